@@ -1,0 +1,451 @@
+Imports System.Drawing.Printing
+Imports Microsoft.VisualBasic.PowerPacks
+
+Partial Public Class betakiso
+    Inherits System.Windows.Forms.Form
+
+    Private Sub BasicCreaterToolButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+        Dim i, p, block部材No0 As Integer
+        Dim n As Integer
+        Dim killDATE As String
+        block部材No0 = 0
+        n = 0
+        p = 0
+        killDATE = ""
+
+        ' Any run-time error jumps to ERR_SYORI. There the print panel is hidden and the menu and
+        ' tabs are enabled again.
+        On Error GoTo ERR_SYORI
+
+        ' If either flag is True, the print stops here, before any dialog or control is changed.
+        If (HozonCHK Or ベタ基礎登録Chk) Then
+            MessageBox.Show(Msg.pbw, Msg.msgTitle, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Exit Sub
+        End If
+
+        ' The Then branch is empty on purpose. Only the listed file names go on; every other name
+        ' shows the warning and stops.
+        If (FileName = Msg.npf Or FileName = Msg.npg) Or _
+            (FileName = Msg.tqu) Or _
+            (FileName = Msg.nph Or FileName = Msg.npi Or FileName = Msg.npj Or FileName = Msg.npk) Or _
+            (FileName = Msg.npl Or FileName = Msg.npm Or FileName = Msg.npn Or FileName = Msg.npo Or FileName = Msg.npp Or FileName = Msg.npq) Then
+
+        Else
+            MessageBox.Show(Msg.pbu, Msg.msgTitle, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+            Exit Sub
+
+        End If
+
+        ' When 体験版Chk is False, the print is refused.
+        If 体験版Chk = False Then
+            MessageBox.Show(Msg.pbv, Msg.msgTitle2, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+            Exit Sub
+        End If
+
+        If KeisanHoho = 11 And 建物重量選択Chk = True Then
+            If Kaidate = 0 Then
+
+                For i = 0 To 5
+                    ' Val of a blank field is 0, so a zero on either side skips the comparison.
+                    ' Only two non-zero values that differ raise the question.
+                    If (Val(Beta接地圧(i, 3)) > 0 And Val(maincad.Text地耐力上屋平家.Text) > 0) And Val(Beta接地圧(i, 3)) <> Val(maincad.Text地耐力上屋平家.Text) Then
+                        ' Cancel abandons the whole print setup. OK continues, and Exit For makes
+                        ' sure the question is asked at most once for this check.
+                        If MessageBox.Show(Msg.msg接地圧地耐力確認, Msg.kfm, MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.OK Then Exit Sub
+                        Exit For
+                    End If
+                Next
+
+            Else
+
+                If Kaidate = 1 Then
+                    For i = 0 To 5
+                        If ((Val(Beta接地圧(i, 3)) > 0 And Val(maincad.Text地耐力上屋その他.Text) > 0) And Val(Beta接地圧(i, 3)) <> Val(maincad.Text地耐力上屋その他.Text)) Or _
+                           ((Val(Beta接地圧(i, 4)) > 0 And Val(maincad.Text地耐力上屋平家.Text) > 0) And Val(Beta接地圧(i, 4)) <> Val(maincad.Text地耐力上屋平家.Text)) Then
+                            If MessageBox.Show(Msg.msg接地圧地耐力確認, Msg.kfm, MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.OK Then Exit Sub
+                            Exit For
+                        End If
+                    Next
+
+
+                End If
+            End If
+        Else
+            If Kaidate = 0 Then
+
+                For i = 0 To 5
+                    If (Val(Beta接地圧(i, 3)) > 0 And Val(maincad.Text簡地耐力上屋平家.Text) > 0) And Val(Beta接地圧(i, 3)) <> Val(maincad.Text簡地耐力上屋平家.Text) Then
+                        If MessageBox.Show(Msg.msg接地圧簡地耐力確認, Msg.kfm, MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.OK Then Exit Sub
+                        Exit For
+                    End If
+                Next
+
+            Else
+
+                If Kaidate = 1 Then
+                    For i = 0 To 5
+                        If ((Val(Beta接地圧(i, 3)) > 0 And Val(maincad.Text簡地耐力上屋その他.Text) > 0) And Val(Beta接地圧(i, 3)) <> Val(maincad.Text簡地耐力上屋その他.Text)) Or _
+                           ((Val(Beta接地圧(i, 4)) > 0 And Val(maincad.Text簡地耐力上屋平家.Text) > 0) And Val(Beta接地圧(i, 4)) <> Val(maincad.Text簡地耐力上屋平家.Text)) Then
+                            If MessageBox.Show(Msg.msg接地圧簡地耐力確認, Msg.kfm, MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.OK Then Exit Sub
+                            Exit For
+                        End If
+                    Next
+
+
+                End If
+            End If
+        End If
+
+        For i = 0 To 5
+
+            ' Only rows whose column 2 equals Msg.mxc are compared against the horizontal load in
+            ' Beta水平荷重(63).
+            If Beta接地圧(i, 2) = Msg.mxc And Val(Beta水平荷重(63)) > 0 And Val(Beta接地圧(i, 11)) > 0 And Val(Beta水平荷重(63)) <> Val(Beta接地圧(i, 11)) Then
+                If MessageBox.Show(Msg.msg接地圧水平荷重確認, Msg.kfm, MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.OK Then Exit Sub
+                Exit For
+            End If
+
+        Next
+
+        Call betakisolist()
+
+        If KeisanHoho = 11 And 建物重量選択Chk = True Then
+            For i = 0 To 9
+                If (Val(Betaスラブ(i, 9)) > 0) Then
+                    ' A slab value is accepted when it equals either the その他 or the 平家 capacity.
+                    ' The question appears only when it matches neither, for example 30 against 20
+                    ' and 50.
+                    If (Val(maincad.Text地耐力上屋その他.Text) > 0 And Val(Betaスラブ(i, 9)) = Val(maincad.Text地耐力上屋その他.Text)) Then
+
+                    ElseIf (Val(maincad.Text地耐力上屋平家.Text) > 0 And Val(Betaスラブ(i, 9)) = Val(maincad.Text地耐力上屋平家.Text)) Then
+                    Else
+                        If MessageBox.Show(Msg.msgスラブ地耐力確認, Msg.kfm, MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.OK Then Exit Sub
+                        Exit For
+                    End If
+
+                End If
+            Next
+        Else
+            For i = 0 To 9
+                If (Val(Betaスラブ(i, 9)) > 0) Then
+                    If (Val(maincad.Text簡地耐力上屋その他.Text) > 0 And Val(Betaスラブ(i, 9)) = Val(maincad.Text簡地耐力上屋その他.Text)) Then
+
+                    ElseIf (Val(maincad.Text簡地耐力上屋平家.Text) > 0 And Val(Betaスラブ(i, 9)) = Val(maincad.Text簡地耐力上屋平家.Text)) Then
+
+                    Else
+                        If MessageBox.Show(Msg.msgスラブ地耐力確認, Msg.kfm, MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.OK Then Exit Sub
+                        Exit For
+                    End If
+
+                End If
+            Next
+        End If
+
+
+        For i = 0 To 9
+
+            If Betaスラブ(i, 8) = Msg.mxc And Val(Beta水平荷重(63)) > 0 And Val(Betaスラブ(i, 10)) > 0 And Val(Beta水平荷重(63)) <> Val(Betaスラブ(i, 10)) Then
+                If MessageBox.Show(Msg.msgスラブ水平荷重確認, Msg.kfm, MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.OK Then Exit Sub
+                Exit For
+            End If
+
+        Next
+
+
+        If KeisanHoho = 11 And 建物重量選択Chk = True Then
+            For i = 0 To 9
+                ' When Radio基礎梁状態A is checked, the beam capacities are not compared at all.
+                If Radio基礎梁状態A.Checked = False Then
+                    If (Val(Beta基礎梁(i, 7)) > 0) Then
+                        If (Val(maincad.Text地耐力上屋平家無.Text) > 0 And Val(Beta基礎梁(i, 7)) = Val(maincad.Text地耐力上屋平家無.Text)) Then
+
+                        ElseIf (Val(maincad.Text地耐力上屋その他無.Text) > 0 And Val(Beta基礎梁(i, 7)) = Val(maincad.Text地耐力上屋その他無.Text)) Then
+
+                        Else
+                            If MessageBox.Show(Msg.tty, Msg.kfm, MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.OK Then Exit Sub
+                            Exit For
+                        End If
+
+                    End If
+                End If
+            Next
+        Else
+            For i = 0 To 9
+                If Radio基礎梁状態A.Checked = False Then
+                    If (Val(Beta基礎梁(i, 7)) > 0) Then
+                        If (Val(maincad.Text簡地耐力上屋平家無.Text) > 0 And Val(Beta基礎梁(i, 7)) = Val(maincad.Text簡地耐力上屋平家無.Text)) Then
+
+                        ElseIf (Val(maincad.Text簡地耐力上屋その他無.Text) > 0 And Val(Beta基礎梁(i, 7)) = Val(maincad.Text簡地耐力上屋その他無.Text)) Then
+
+                        Else
+                            If MessageBox.Show(Msg.tty, Msg.kfm, MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.OK Then Exit Sub
+                            Exit For
+                        End If
+
+                    End If
+                End If
+            Next
+        End If
+
+
+        For i = 0 To 9
+
+            If Beta基礎梁(bjl, 12) = Msg.mxc And Val(Beta水平荷重(63)) > 0 And Val(Beta基礎梁(i, 14)) > 0 And Val(Beta水平荷重(63)) <> Val(Beta基礎梁(i, 14)) Then
+                If MessageBox.Show(Msg.msg基礎梁水平荷重確認, Msg.kfm, MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.OK Then Exit Sub
+                Exit For
+            End If
+
+        Next
+
+        Radio表示印刷.Checked = True
+        PrintPreviewDialog1.Icon = Me.Icon
+        Checkベタ基礎頁印刷.Checked = True
+        ベタ基礎印刷頁有 = True
+        Radio表示プレビュー.Checked = True
+        Radio単頁印刷.Checked = True
+        GroupBox103.Visible = False
+        Numeric部数.Text = Msg.部数初期値
+        プリンター列挙List.Items.Clear()
+        プリンター選択Combo.Items.Clear()
+
+        Dim pkname, defPrinter As String
+        Dim item As Object
+
+        For Each pkname In Printing.PrinterSettings.InstalledPrinters
+            プリンター列挙List.Items.Add(pkname)
+        Next
+
+        If プリンター列挙List.Items.Count > 0 Then
+
+            For i = 0 To (プリンター列挙List.Items.Count - 1)
+                item = プリンター列挙List.Items(i).ToString
+
+                プリンター選択Combo.Items.Add(item)
+            Next
+
+        End If
+
+        Call tag()
+
+        Pinsatu = KankyoSettei(60)
+        Pinsatu2 = KankyoSettei(401)
+        Dim PDdocument As New PrintDocument()
+        defPrinter = PDdocument.PrinterSettings.PrinterName
+        ' A printer saved in KankyoSettei(60) takes priority. When that setting is empty, the
+        ' system default printer is used, but only if it has a name.
+        If Pinsatu = "" Then
+            If defPrinter <> "" Then プリンター選択Combo.Text = defPrinter
+        Else
+            プリンター選択Combo.Text = Pinsatu
+        End If
+        給紙選択Combo.Text = Pinsatu2
+
+        プリンター列挙List.Items.Clear()
+
+        ベタ基礎印刷Chk = True
+        Checkベタ基礎表紙.Checked = True
+        Checkベタ基礎面積長さ.Checked = True
+
+        ' The building weight section is offered only when at least one capacity is non-zero.
+        ' KeisanHoho 11 with 建物重量選択Chk reads the detailed fields, and 11 or 12 otherwise reads the
+        ' 簡 fields. Any other method disables the section.
+        If KeisanHoho = 11 And 建物重量選択Chk = True Then
+            If Val(maincad.Text地耐力平家.Text) = 0 And Val(maincad.Text地耐力その他.Text) = 0 Then
+                Checkベタ基礎建物重量.Checked = False
+                Checkベタ基礎建物重量.Enabled = False
+            Else
+                Checkベタ基礎建物重量.Checked = True
+            End If
+        ElseIf KeisanHoho = 11 Or KeisanHoho = 12 Then
+            If Val(maincad.Text簡地耐力平家.Text) = 0 And Val(maincad.Text簡地耐力その他.Text) = 0 Then
+                Checkベタ基礎建物重量.Checked = False
+                Checkベタ基礎建物重量.Enabled = False
+            Else
+                Checkベタ基礎建物重量.Checked = True
+            End If
+        Else
+            Checkベタ基礎建物重量.Checked = False
+            Checkベタ基礎建物重量.Enabled = False
+        End If
+
+        ' The shear force section needs a positive value in maincad.LabelＰeR層.
+        If Val(maincad.LabelＰeR層.Text) > 0 Then
+            Checkベタ基礎層せん断力.Checked = True
+        Else
+            Checkベタ基礎層せん断力.Checked = False
+            Checkベタ基礎層せん断力.Enabled = False
+        End If
+
+        For i = 0 To 6
+            If Beta接地圧(i, 0) <> "" Then
+                Exit For
+            End If
+            ' The last row is empty here, so no row has data; the loop then finishes with i = 7,
+            ' which skips the copy below.
+            If i = 6 Then
+                Checkベタ基礎接地圧算定.Checked = False
+                Checkベタ基礎接地圧算定.Enabled = False
+            End If
+        Next
+
+        ' When the search loop above runs to the end without Exit For, i is left at 7, so i <= 6
+        ' means a non-empty row was found at index i.
+        If i <= 6 Then
+            Checkベタ基礎接地圧算定.Checked = True
+
+            block部材No0 = -1
+
+
+            ' bia is blanked first, so rows left over from an earlier print cannot remain after
+            ' the packed rows.
+            For n = 0 To 6
+                For p = 0 To 29
+                    bia(n, p) = ""
+                Next
+            Next
+
+            ' Non-empty rows are packed to the front of bia in their original order. block部材No0
+            ' starts at -1, so the first copied row lands at 0: if only rows 1 and 4 have data,
+            ' they become bia(0, *) and bia(1, *).
+            For n = 0 To 6
+                If Beta接地圧(n, 0) <> "" Then
+                    block部材No0 = block部材No0 + 1
+                    For p = 0 To 29
+                        bia(block部材No0, p) = Beta接地圧(n, p)
+                    Next
+                End If
+            Next
+
+        End If
+
+        ' The horizontal load section depends only on whether Beta水平荷重(63) holds any text.
+        If Beta水平荷重(63) = "" Then
+            Checkベタ基礎水平荷重算定.Checked = False
+            Checkベタ基礎水平荷重算定.Enabled = False
+        Else
+            Checkベタ基礎水平荷重算定.Checked = True
+        End If
+
+        For i = 0 To 9
+            If Betaスラブ(i, 0) <> "" Then
+                Exit For
+            End If
+            If i = 9 Then
+                Checkベタ基礎基礎スラブ算定.Checked = False
+                Checkベタ基礎基礎スラブ算定.Enabled = False
+            End If
+        Next
+
+        ' The same loop-exit test as above: a finished For i = 0 To 9 leaves i at 10.
+        If i <= 9 Then
+            Checkベタ基礎基礎スラブ算定.Checked = True
+
+            block部材No0 = -1
+
+
+            For n = 0 To 9
+                For p = 0 To 69
+                    bib(n, p) = ""
+                Next
+            Next
+
+            ' Slab rows are packed to the front of bib the same way, 70 columns each.
+            For n = 0 To 9
+                If Betaスラブ(n, 0) <> "" Then
+                    block部材No0 = block部材No0 + 1
+                    For p = 0 To 69
+                        bib(block部材No0, p) = Betaスラブ(n, p)
+                    Next
+                End If
+            Next
+
+        End If
+
+        For i = 0 To 9
+            If Beta基礎梁(i, 0) <> "" Then
+                Exit For
+            End If
+            If i = 9 Then
+                Checkベタ基礎基礎梁算定.Checked = False
+                Checkベタ基礎基礎梁算定.Enabled = False
+            End If
+        Next
+
+        If i <= 9 Then
+            Checkベタ基礎基礎梁算定.Checked = True
+
+            block部材No0 = -1
+
+
+            For n = 0 To 9
+                For p = 0 To 89
+                    bic(n, p) = ""
+                Next
+            Next
+
+            ' Beam rows are packed to the front of bic, 90 columns each.
+            For n = 0 To 9
+                If Beta基礎梁(n, 0) <> "" Then
+                    block部材No0 = block部材No0 + 1
+                    For p = 0 To 89
+                        bic(block部材No0, p) = Beta基礎梁(n, p)
+                    Next
+                End If
+            Next
+
+        End If
+
+        For i = 0 To 9
+            If Beta人通口(i, 0) <> "" Then
+                Exit For
+            End If
+            If i = 9 Then
+                Checkベタ基礎人通口算定.Checked = False
+                Checkベタ基礎人通口算定.Enabled = False
+            End If
+        Next
+
+        If i <= 9 Then
+            Checkベタ基礎人通口算定.Checked = True
+
+            block部材No0 = -1
+
+
+            For n = 0 To 9
+                For p = 0 To 69
+                    bid(n, p) = ""
+                Next
+            Next
+
+            ' Rows are packed to the front of bid, 70 columns each.
+            For n = 0 To 9
+                If Beta人通口(n, 0) <> "" Then
+                    block部材No0 = block部材No0 + 1
+                    For p = 0 To 69
+                        bid(block部材No0, p) = Beta人通口(n, p)
+                    Next
+                End If
+            Next
+
+        End If
+
+        Buttonベタ基礎印刷全選択.Text = Msg.mzm
+        ' The menu and tabs stay disabled while the print panel is open, so the data cannot change
+        ' underneath it.
+        MenuStrip1.Enabled = False
+        TabControl1.Enabled = False
+        Panel印刷.Visible = True
+
+        Exit Sub
+
+ERR_SYORI:
+        MessageBox.Show(Msg.pby, Msg.msgTitle, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+        Panel印刷.Visible = False
+        MenuStrip1.Enabled = True
+        TabControl1.Enabled = True
+        Exit Sub
+
+    End Sub
+
+End Class

@@ -1,0 +1,265 @@
+Imports System.Math
+Imports Microsoft.VisualBasic.PowerPacks
+
+
+Partial Public Class maincad
+    Inherits Form
+
+    Dim WakuX As Object
+
+    Dim WakuY As Object
+
+    Dim WakuY2 As Object
+
+    Dim mojiScale As Object
+
+    Dim DxfFileNo As Integer
+
+    Dim mojisuu As Integer
+
+    Private Sub DXFColumnKiji1()
+        Dim JYOU(), JYOUstr() As Object
+        Dim j As Integer
+        Dim MY As Integer
+        Dim kazu As Integer
+        Dim MY_STR As String = ""
+        '柱符号文字cehck用
+
+        ReDim JYOU(4), JYOUstr(4)
+        ' With no lines or no areas there is nothing to label, and the file is left untouched.
+        If mainform.LineCount = 0 Or mainform.Kaku3Count = 0 Then Exit Sub
+
+        For MY = 1 To mainform.Kaku3Count
+            kazu = 0
+            For j = 1 To mainform.LineCount
+                ' A row belongs to this outline only if its area number, character count and type
+                ' 5 all match.
+                If mainform.CadData(j, 9) = MY And mainform.CadData(j, 8) = mojisuu And mainform.CadData(j, 0) = 5 Then
+                    kazu = kazu + 1
+                    If kazu = 1 Then '      ' aReaの３点ピックアップしてＸＹ座標を保存する
+                        JYOU(0) = mainform.CadData(j, 1)
+                        JYOUstr(0) = mainform.CadData(j, 2)
+                        ' JYOU(3) repeats the first point, but only indices 0 to 2 feed the centre
+                        ' below.
+                        JYOU(3) = mainform.CadData(j, 1)
+                        JYOUstr(3) = mainform.CadData(j, 2)
+                    ElseIf kazu = 2 Then
+                        JYOU(1) = mainform.CadData(j, 1)
+                        JYOUstr(1) = mainform.CadData(j, 2)
+                    Else
+                        ' A label is only written once at least three outline rows have been
+                        ' collected, so an outline with fewer than three matching rows gets no
+                        ' label.
+                        If kazu = 3 Then
+                            JYOU(2) = mainform.CadData(j, 1)
+                            JYOUstr(2) = mainform.CadData(j, 2)
+                        End If
+
+                        MY_STR = mainform.CadData(j, 5)
+                        mainform.SitumeiHyoji = mainform.CadData(j, 14)
+                        ' When the row's flag is 1, no label is written for that row; the flag is
+                        ' also stored on mainform, so it stays set after this method returns.
+                        If mainform.SitumeiHyoji = 1 Then GoTo skip12
+                        PrintLine(DxfFileNo, dxfcode.mojiPoint2)  ''  柱符号出力
+                        PrintLine(DxfFileNo, dxfcode.mojiZahyouxy2)
+                        PrintLine(DxfFileNo, dxfcode.mojiHeight2)
+                        PrintLine(DxfFileNo, dxfcode.mojiAngle2) ''０角度
+                        PrintLine(DxfFileNo, dxfcode.mojiText2)     '' code
+                        PrintLine(DxfFileNo, dxfcode.mojiLayer2) ''ＸＹ
+
+                        ' The label's X is the average of the first three outline points, shifted
+                        ' by the drawing's X origin DxfWidthX(0), then moved left by half the text
+                        ' width at 200 units per character so the text centres on the column. For
+                        ' points 1000, 2000 and 3000, origin 500 and "C1": 2000 - 500 - 200 =
+                        ' 1300.
+                        PrintLine(DxfFileNo, (((JYOU(0) + JYOU(1) + JYOU(2)) / 3 - mainform.DxfWidthX(0)) - (Len(MY_STR) * 200 / 2))) ''  c文字中心を柱頭位置にする
+                        PrintLine(DxfFileNo, dxfcode.mojiZahyouy2)
+
+                        ' The Y centre uses the same three-point average less the origin
+                        ' DxfWidthY(0), lowered by a fixed 125 units.
+                        PrintLine(DxfFileNo, (((JYOUstr(0) + JYOUstr(1) + JYOUstr(2)) / 3 - mainform.DxfWidthY(0)) - 125))
+
+                        PrintLine(DxfFileNo, dxfcode.mojiHeight3)
+                        PrintLine(DxfFileNo, dxfcode.mojiAngle3)
+                        PrintLine(DxfFileNo, dxfcode.mojiLayer3)
+
+
+                        '日本文字を出力 
+
+                        PrintLine(DxfFileNo, MY_STR)   '' code
+                        PrintLine(DxfFileNo, dxfcode.mojiTenkai2) ''ＸＹ
+                        ' Type 1 ends the label with the scale record, other types with ATACho.
+                        If mainform.DxfCADType = 1 Then
+                            PrintLine(DxfFileNo, dxfcode.scalecode) ''ＸＹ
+                        Else
+                            PrintLine(DxfFileNo, dxfcode.ATACho) ''ＸＹ
+                        End If
+                        PrintLine(DxfFileNo, dxfcode.mojiCodeEND)  '' 出力ANG
+
+                        PrintLine(DxfFileNo, dxfcode.scalecode)
+                        PrintLine(DxfFileNo, dxfcode.dxfENDS)  '' 出力ANG
+                    End If
+skip12:
+                End If
+            Next j
+
+        Next MY
+END1:
+    End Sub
+
+    ''' <summary>
+    ''' Opens a text record. The caller must write the coordinates and text next, then call
+    ''' DXFMojiEnd to close it.
+    ''' </summary>
+    Private Sub DXFMojiStart()
+
+        PrintLine(DxfFileNo, dxfcode.mojiPoint2)
+        PrintLine(DxfFileNo, dxfcode.mojiZahyouxy2)
+        PrintLine(DxfFileNo, dxfcode.mojiHeight1)
+        PrintLine(DxfFileNo, dxfcode.mojiAngle2)
+        PrintLine(DxfFileNo, dxfcode.mojiText2)
+
+    End Sub
+
+    Private Sub DXFMojiEnd()
+
+        PrintLine(DxfFileNo, dxfcode.mojiTenkai2)
+        ' Type 1 writes the shared scale record, other types write the form's mojiScale.
+        If mainform.DxfCADType = 1 Then
+            PrintLine(DxfFileNo, dxfcode.scalecode)
+        Else
+            PrintLine(DxfFileNo, mojiScale)
+        End If
+        PrintLine(DxfFileNo, dxfcode.mojiCodeEND)
+        PrintLine(DxfFileNo, dxfcode.scalecode)
+        PrintLine(DxfFileNo, dxfcode.dxfENDS)
+
+    End Sub
+
+    ''' <summary>
+    ''' Horizontal line at WakuY, running from WakuX to WakuX + 18100.
+    ''' </summary>
+    Private Sub DXFWakuLine1()
+
+        PrintLine(DxfFileNo, dxfcode.lineStart)
+        PrintLine(DxfFileNo, dxfcode.mojiZahyouxy2)
+        PrintLine(DxfFileNo, dxfcode.lineName)
+        PrintLine(DxfFileNo, dxfcode.lineCode1)
+        PrintLine(DxfFileNo, dxfcode.lineCode2)
+        PrintLine(DxfFileNo, dxfcode.mojiAngle2)
+        PrintLine(DxfFileNo, dxfcode.lineType1)
+        PrintLine(DxfFileNo, dxfcode.mojiLayer2)
+        PrintLine(DxfFileNo, WakuX)
+        PrintLine(DxfFileNo, dxfcode.mojiZahyouy2)
+        PrintLine(DxfFileNo, WakuY)
+        PrintLine(DxfFileNo, dxfcode.lineZahyoux2)
+        PrintLine(DxfFileNo, WakuX + 18100)
+        PrintLine(DxfFileNo, dxfcode.lineZahyouy2)
+        PrintLine(DxfFileNo, WakuY)
+        PrintLine(DxfFileNo, dxfcode.dxfENDS)
+
+    End Sub
+
+    Private Sub DXFWakuLine2()
+
+        PrintLine(DxfFileNo, dxfcode.lineStart)
+        PrintLine(DxfFileNo, dxfcode.mojiZahyouxy2)
+        PrintLine(DxfFileNo, dxfcode.lineName)
+        PrintLine(DxfFileNo, dxfcode.lineCode1)
+        PrintLine(DxfFileNo, dxfcode.lineCode2)
+        PrintLine(DxfFileNo, dxfcode.mojiAngle2)
+        PrintLine(DxfFileNo, dxfcode.lineType1)
+        PrintLine(DxfFileNo, dxfcode.mojiLayer2)
+        ' Same as DXFWakuLine1, but the line starts 3500 units to the right.
+        PrintLine(DxfFileNo, WakuX + 3500)
+        PrintLine(DxfFileNo, dxfcode.mojiZahyouy2)
+        PrintLine(DxfFileNo, WakuY)
+        PrintLine(DxfFileNo, dxfcode.lineZahyoux2)
+        PrintLine(DxfFileNo, WakuX + 18100)
+        PrintLine(DxfFileNo, dxfcode.lineZahyouy2)
+        PrintLine(DxfFileNo, WakuY)
+        PrintLine(DxfFileNo, dxfcode.dxfENDS)
+
+    End Sub
+
+    Private Sub DXFWakuLine3()
+
+        PrintLine(DxfFileNo, dxfcode.lineStart)
+        PrintLine(DxfFileNo, dxfcode.mojiZahyouxy2)
+        PrintLine(DxfFileNo, dxfcode.lineName)
+        PrintLine(DxfFileNo, dxfcode.lineCode1)
+        PrintLine(DxfFileNo, dxfcode.lineCode2)
+        PrintLine(DxfFileNo, dxfcode.mojiAngle2)
+        ' Same span as DXFWakuLine1, drawn with line type 2.
+        PrintLine(DxfFileNo, dxfcode.lineType2)
+        PrintLine(DxfFileNo, dxfcode.mojiLayer2)
+        PrintLine(DxfFileNo, WakuX)
+        PrintLine(DxfFileNo, dxfcode.mojiZahyouy2)
+        PrintLine(DxfFileNo, WakuY)
+        PrintLine(DxfFileNo, dxfcode.lineZahyoux2)
+        PrintLine(DxfFileNo, WakuX + 18100)
+        PrintLine(DxfFileNo, dxfcode.lineZahyouy2)
+        PrintLine(DxfFileNo, WakuY)
+        PrintLine(DxfFileNo, dxfcode.dxfENDS)
+
+    End Sub
+
+    ''' <summary>
+    ''' Writes the top line at WakuY and two vertical lines from WakuY2 to WakuY, at WakuX and at
+    ''' WakuX + 18100.
+    ''' </summary>
+    Private Sub DXFWakuBox()
+
+        PrintLine(DxfFileNo, dxfcode.lineStart)
+        PrintLine(DxfFileNo, dxfcode.mojiZahyouxy2)
+        PrintLine(DxfFileNo, dxfcode.lineName)
+        PrintLine(DxfFileNo, dxfcode.lineCode1)
+        PrintLine(DxfFileNo, dxfcode.lineCode2)
+        PrintLine(DxfFileNo, dxfcode.mojiAngle2)
+        PrintLine(DxfFileNo, dxfcode.lineType1)
+        PrintLine(DxfFileNo, dxfcode.mojiLayer2)
+        PrintLine(DxfFileNo, WakuX)
+        PrintLine(DxfFileNo, dxfcode.mojiZahyouy2)
+        PrintLine(DxfFileNo, WakuY)
+        PrintLine(DxfFileNo, dxfcode.lineZahyoux2)
+        PrintLine(DxfFileNo, WakuX + 18100)
+        PrintLine(DxfFileNo, dxfcode.lineZahyouy2)
+        PrintLine(DxfFileNo, WakuY)
+        PrintLine(DxfFileNo, dxfcode.dxfENDS)
+
+        PrintLine(DxfFileNo, dxfcode.lineStart)
+        PrintLine(DxfFileNo, dxfcode.mojiZahyouxy2)
+        PrintLine(DxfFileNo, dxfcode.lineName)
+        PrintLine(DxfFileNo, dxfcode.lineCode1)
+        PrintLine(DxfFileNo, dxfcode.lineCode2)
+        PrintLine(DxfFileNo, dxfcode.mojiAngle2)
+        PrintLine(DxfFileNo, dxfcode.lineType1)
+        PrintLine(DxfFileNo, dxfcode.mojiLayer2)
+        PrintLine(DxfFileNo, WakuX)
+        PrintLine(DxfFileNo, dxfcode.mojiZahyouy2)
+        PrintLine(DxfFileNo, WakuY2)
+        PrintLine(DxfFileNo, dxfcode.lineZahyoux2)
+        PrintLine(DxfFileNo, WakuX)
+        PrintLine(DxfFileNo, dxfcode.lineZahyouy2)
+        PrintLine(DxfFileNo, WakuY)
+        PrintLine(DxfFileNo, dxfcode.dxfENDS)
+
+        PrintLine(DxfFileNo, dxfcode.lineStart)
+        PrintLine(DxfFileNo, dxfcode.mojiZahyouxy2)
+        PrintLine(DxfFileNo, dxfcode.lineName)
+        PrintLine(DxfFileNo, dxfcode.lineCode1)
+        PrintLine(DxfFileNo, dxfcode.lineCode2)
+        PrintLine(DxfFileNo, dxfcode.mojiAngle2)
+        PrintLine(DxfFileNo, dxfcode.lineType1)
+        PrintLine(DxfFileNo, dxfcode.mojiLayer2)
+        PrintLine(DxfFileNo, WakuX + 18100)
+        PrintLine(DxfFileNo, dxfcode.mojiZahyouy2)
+        PrintLine(DxfFileNo, WakuY2)
+        PrintLine(DxfFileNo, dxfcode.lineZahyoux2)
+        PrintLine(DxfFileNo, WakuX + 18100)
+        PrintLine(DxfFileNo, dxfcode.lineZahyouy2)
+        PrintLine(DxfFileNo, WakuY)
+        PrintLine(DxfFileNo, dxfcode.dxfENDS)
+
+    End Sub
+End Class

@@ -1,0 +1,1848 @@
+Option Explicit On
+Imports System.Math
+Imports System.Drawing.Printing
+Imports System.Drawing
+
+Partial Public Class betakiso
+    Inherits System.Windows.Forms.Form
+
+#Region "プレビュー印刷処理"
+
+
+    ''' <summary>
+    ''' Draws one report page per PrintPage call. bip is the section index and picks the Case. bix
+    ''' counts sheets within a section that spans several calls. After drawing a page the handler
+    ''' returns at once with HasMorePages set. When no later tick box is on, the counters are reset
+    ''' and HasMorePages is False. The Handles clause also attaches this routine to the form's Load
+    ''' and FormClosing events.
+    ''' </summary>
+    Private Sub BetaKisoPrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) _
+        Handles MyBase.Load, Me.FormClosing, PrintDocument1.PrintPage
+
+
+        Dim i As Integer = 0
+        Dim n As Integer = 0
+
+        ' This is the preview dialog's ToolStrip, found at index ma.ml.obb. TryCast leaves it
+        ' Nothing when that control is not a ToolStrip, and every use below checks for Nothing
+        ' first.
+        Dim tDefaultFonttS As System.Windows.Forms.ToolStrip
+        tDefaultFonttS = TryCast(PrintPreviewDialog1.Controls(ma.ml.obb), ToolStrip)
+        If tDefaultFonttS IsNot Nothing Then
+            '印刷ボタンを無効にする
+            tDefaultFonttS.Items(ma.ml.obc).Enabled = False
+        End If
+
+
+' From here on, any runtime error jumps to Label1. The ToolStrip lookup above is not covered by
+' that handler.
+On Error GoTo Label1
+
+        ' Kaidate 0 and 1 each have two sequences. The full one runs only when KeisanHoho is 11
+        ' and 建物重量選択Chk is True; the shorter one runs otherwise. Case numbers differ between the
+        ' four Select blocks, so a new page has to be placed in each of them separately.
+        If ma.mh.Kaidate = 0 Then
+            If Me.ma.mh.KeisanHoho = 11 And Me.ma.mh.建物重量選択Chk = True Then
+
+                ' Full sequence for Kaidate 0: 0 cover, 1 and 2 plan sheets, 3 building weight, 4
+                ' shear (Call_Cad 1013), 5 horizontal load (1015), 6 ground pressure (1016), 7
+                ' slab (1017), 8 beam (1018), 9 access opening. bip 100 matches no Case, so a call
+                ' with that value draws nothing.
+                Select Case bip
+
+                    Case 0
+                        If tDefaultFonttS IsNot Nothing Then
+                            '印刷ボタンを無効にする
+                            tDefaultFonttS.Items(ma.ml.obc).Enabled = False
+                        End If
+
+                        '40 ベタ基礎地盤表紙出力
+                        If Me.Checkベタ基礎表紙.Checked = True Then
+                            lz.md.Forms.maincad.表紙作成(e.Graphics)
+                            ' The cover is the last page only when every later tick box is off. In
+                            ' that case the report ends here; otherwise the next section follows.
+                            If Me.Checkベタ基礎面積長さ.Checked = False And _
+                                Checkベタ基礎建物重量.Checked = False And _
+                                Checkベタ基礎層せん断力.Checked = False And _
+                                Checkベタ基礎水平荷重算定.Checked = False And _
+                                Checkベタ基礎接地圧算定.Checked = False And _
+                                Checkベタ基礎基礎スラブ算定.Checked = False And _
+                                Checkベタ基礎基礎梁算定.Checked = False And _
+                                Checkベタ基礎人通口算定.Checked = False Then
+
+                                ' End of report. bip 100 matches no Case in any block, bix returns
+                                ' to 1, the other counters are cleared, and the two ma.mh values
+                                ' are set to 1.
+                                bip = 100 '印刷番号を設定
+                                bix = 1
+
+                                bjc = 1
+                                biy = 0
+                                biz = 0
+                                bja = 0
+                                bjb = 0
+
+                                ' ma.mh.ベタ基礎印刷NO and ベタ基礎印刷MMkai are assigned alongside bip and
+                                ' bix at each step, so code outside this form sees the current
+                                ' position.
+                                ma.mh.ベタ基礎印刷NO = 1
+                                ma.mh.ベタ基礎印刷MMkai = 1
+                                '印刷ダイアログのみ表示
+                                Me.PrintPreviewDialog1.Document = Me.PrintDocument2
+                                e.HasMorePages = False '１つ印刷時
+                                Exit Sub
+                            Else
+                                ' More pages follow the cover, so bip moves to 1 and the next call
+                                ' starts at the plan sheets.
+                                bix = 1
+                                bip = bip + 1
+                                ma.mh.ベタ基礎印刷MMkai = bix
+                                ma.mh.ベタ基礎印刷NO = bip
+                                e.HasMorePages = True 'リスト印刷時
+                                Exit Sub
+                            End If
+                        Else
+                            ' With the cover box off, nothing is drawn on this call and
+                            ' HasMorePages is not set here. Only bip and its mirror advance.
+                            bix = 1
+                            bip = bip + 1
+                            ma.mh.ベタ基礎印刷MMkai = bix
+                            ma.mh.ベタ基礎印刷NO = bip
+                        End If
+                    Case 1
+                        If tDefaultFonttS IsNot Nothing Then
+                            '印刷ボタンを無効にする
+                            tDefaultFonttS.Items(ma.ml.obc).Enabled = False
+                        End If
+
+                        ' For Kaidate 0 the plan sheets take two calls in this case: one with bix
+                        ' 1 and one with bix 4.
+                        If Me.Checkベタ基礎面積長さ.Checked = True Then
+                            lz.md.Forms.maincad.ヘッダー01作図(e.Graphics)
+                            lz.md.Forms.maincad.平面図凡例作図(e.Graphics)
+                            lz.md.Forms.maincad.グリッド作図(e.Graphics)
+                            lz.md.Forms.maincad.一般床作図(e.Graphics)
+                            ' bix goes from 1 to 4 while bip stays at 1, so the next call runs
+                            ' this case again with bix 4.
+                            If bix = 1 Then
+                                bix = 4
+                                ma.mh.ベタ基礎印刷MMkai = bix
+                                e.HasMorePages = True '１つ印刷時
+                                Exit Sub
+                            ElseIf bix = 4 Then
+                                bix = 1
+                                bip = bip + 1
+                                ma.mh.ベタ基礎印刷MMkai = bix
+                                ma.mh.ベタ基礎印刷NO = bip
+                                e.HasMorePages = True '１つ印刷時
+                            End If
+                            Exit Sub
+                        Else
+                            ' With the plans off, bip goes up by 2. This skips Case 2 as well,
+                            ' since Case 2 tests the same box and calls the same four routines.
+                            bix = 1
+                            bip = bip + 2
+                            ma.mh.ベタ基礎印刷MMkai = bix
+                            ma.mh.ベタ基礎印刷NO = bip
+                        End If
+                    Case 2
+                        If tDefaultFonttS IsNot Nothing Then
+                            '印刷ボタンを無効にする
+                            tDefaultFonttS.Items(ma.ml.obc).Enabled = False
+                        End If
+
+                        ' Case 2 draws the four plan routines once more. It is the point where the
+                        ' plan section decides whether the report ends.
+                        If Me.Checkベタ基礎面積長さ.Checked = True Then
+                            lz.md.Forms.maincad.ヘッダー01作図(e.Graphics)
+                            lz.md.Forms.maincad.平面図凡例作図(e.Graphics)
+                            lz.md.Forms.maincad.グリッド作図(e.Graphics)
+                            lz.md.Forms.maincad.一般床作図(e.Graphics)
+                            If Me.Checkベタ基礎建物重量.Checked = False And _
+     Me.Checkベタ基礎層せん断力.Checked = False And Me.Checkベタ基礎水平荷重算定.Checked = False And _
+     Me.Checkベタ基礎接地圧算定.Checked = False And Me.Checkベタ基礎基礎スラブ算定.Checked = False And _
+     Me.Checkベタ基礎基礎梁算定.Checked = False And _
+                        Me.Checkベタ基礎人通口算定.Checked = False Then
+
+                                bip = 100 '印刷番号を設定
+                                bix = 1
+                                bjc = 1
+                                biy = 0
+                                biz = 0
+                                bja = 0
+                                bjb = 0
+
+                                ma.mh.ベタ基礎印刷NO = 1
+                                ma.mh.ベタ基礎印刷MMkai = 1
+                                '印刷ダイアログのみ表示
+                                Me.PrintPreviewDialog1.Document = Me.PrintDocument2
+                                e.HasMorePages = False '１つ印刷時
+                                Exit Sub
+                            Else
+                                bix = 1
+                                bip = bip + 1
+                                ma.mh.ベタ基礎印刷MMkai = bix
+                                ma.mh.ベタ基礎印刷NO = bip
+                                e.HasMorePages = True 'リスト印刷時
+                                Exit Sub
+                            End If
+                        Else
+                            bix = 1
+                            bip = bip + 1
+                            ma.mh.ベタ基礎印刷MMkai = bix
+                            ma.mh.ベタ基礎印刷NO = bip
+                        End If
+                    Case 3
+                        If tDefaultFonttS IsNot Nothing Then
+                            '印刷ボタンを無効にする
+                            tDefaultFonttS.Items(ma.ml.obc).Enabled = False
+                        End If
+
+                        ' Case 3 calls ma.kijl before the weight page; the later cases call
+                        ' ma.keisan instead.
+                        Call Me.ma.kijl()
+                        If Checkベタ基礎建物重量.Checked = True Then
+                            lz.md.Forms.maincad.プリンタベタ基礎地耐力出力(e.Graphics)
+                            If Checkベタ基礎層せん断力.Checked = False And _
+         Checkベタ基礎水平荷重算定.Checked = False And _
+         Checkベタ基礎接地圧算定.Checked = False And _
+         Checkベタ基礎基礎スラブ算定.Checked = False And _
+         Checkベタ基礎基礎梁算定.Checked = False And _
+         Checkベタ基礎人通口算定.Checked = False Then
+
+                                bip = 100 '印刷番号を設定
+                                bix = 1
+
+                                bjc = 1
+                                biy = 0
+                                biz = 0
+                                bja = 0
+                                bjb = 0
+
+                                ma.mh.ベタ基礎印刷NO = 1
+                                ma.mh.ベタ基礎印刷MMkai = 1
+                                '印刷ダイアログのみ表示
+                                Me.PrintPreviewDialog1.Document = Me.PrintDocument2
+                                e.HasMorePages = False '１つ印刷時
+                                Exit Sub
+                            Else
+                                bix = 1
+                                bip = bip + 1
+                                ma.mh.ベタ基礎印刷MMkai = bix
+                                ma.mh.ベタ基礎印刷NO = bip
+                                e.HasMorePages = True 'リスト印刷時
+                                Exit Sub
+                            End If
+                        Else
+                            bix = 1
+                            bip = bip + 1
+                            ma.mh.ベタ基礎印刷MMkai = bix
+                            ma.mh.ベタ基礎印刷NO = bip
+                        End If
+                    Case 4
+                        If tDefaultFonttS IsNot Nothing Then
+                            '印刷ボタンを無効にする
+                            tDefaultFonttS.Items(ma.ml.obc).Enabled = False
+                        End If
+
+                        ' ma.keisan runs before the tick box is tested, so it also runs when this
+                        ' page is skipped. It runs again after Call_Cad.
+                        Call Me.ma.keisan()
+                        If Checkベタ基礎層せん断力.Checked = True Then
+                            Call Call_Cad(1013)
+                            Call Me.ma.keisan()
+                            If _
+                                         Checkベタ基礎水平荷重算定.Checked = False And _
+                            Checkベタ基礎接地圧算定.Checked = False And _
+                            Checkベタ基礎基礎スラブ算定.Checked = False And _
+                            Checkベタ基礎基礎梁算定.Checked = False And _
+                            Checkベタ基礎人通口算定.Checked = False Then
+
+                                ' This end differs from the others. bip goes to 0 instead of 100,
+                                ' bjc to 0, and ベタ基礎印刷頁 is cleared. PrintPreviewDialog1.Document
+                                ' is not reassigned. With bip at 0, the next call matches Case 0
+                                ' again.
+                                bip = 0 '印刷番号を設定
+                                bix = 1
+
+                                bjc = 0
+                                biy = 0
+                                biz = 0
+                                bja = 0
+                                bjb = 0
+
+                                ma.mh.ベタ基礎印刷NO = 1
+                                ma.mh.ベタ基礎印刷MMkai = 1
+                                ma.mh.ベタ基礎印刷頁 = 0
+
+                                e.HasMorePages = False '１つ印刷時
+
+                                Exit Sub
+                            Else
+                                bix = 1
+                                bip = bip + 1
+                                ma.mh.ベタ基礎印刷MMkai = bix
+                                ma.mh.ベタ基礎印刷NO = bip
+                                e.HasMorePages = True 'リスト印刷時
+                                Exit Sub
+                            End If
+                        Else
+                            bix = 1
+                            bip = bip + 1
+                            ma.mh.ベタ基礎印刷MMkai = bix
+                            ma.mh.ベタ基礎印刷NO = bip
+                        End If
+                    Case 5
+                        If tDefaultFonttS IsNot Nothing Then
+                            '印刷ボタンを無効にする
+                            tDefaultFonttS.Items(ma.ml.obc).Enabled = False
+                        End If
+
+                        Call Me.ma.keisan()
+                        If Checkベタ基礎水平荷重算定.Checked = True Then
+                            Me.Call_Cad(1015)
+                            Call Me.ma.keisan()
+                            ' Ground pressure, slab, beam and access opening are the only sections
+                            ' left after this page, so only their boxes decide whether the report
+                            ' ends.
+                            If Checkベタ基礎接地圧算定.Checked = False And _
+                            Checkベタ基礎基礎スラブ算定.Checked = False And _
+                            Checkベタ基礎基礎梁算定.Checked = False And _
+                            Checkベタ基礎人通口算定.Checked = False Then
+
+                                bip = 100 '印刷番号を設定
+                                bix = 1
+
+                                bjc = 1
+                                biy = 0
+                                biz = 0
+                                bja = 0
+                                bjb = 0
+
+                                ma.mh.ベタ基礎印刷NO = 1
+                                ma.mh.ベタ基礎印刷MMkai = 1
+                                '印刷ダイアログのみ表示
+                                Me.PrintPreviewDialog1.Document = Me.PrintDocument2
+                                e.HasMorePages = False '１つ印刷時
+                                Exit Sub
+                            Else
+                                bix = 1
+                                bip = bip + 1
+                                ma.mh.ベタ基礎印刷MMkai = bix
+                                ma.mh.ベタ基礎印刷NO = bip
+                                e.HasMorePages = True 'リスト印刷時
+                                Exit Sub
+                            End If
+                        Else
+                            bix = 1
+                            bip = bip + 1
+                            ma.mh.ベタ基礎印刷MMkai = bix
+                            ma.mh.ベタ基礎印刷NO = bip
+                        End If
+                    Case 6
+                        If tDefaultFonttS IsNot Nothing Then
+                            '印刷ボタンを無効にする
+                            tDefaultFonttS.Items(ma.ml.obc).Enabled = False
+                        End If
+
+                        Call Me.ma.keisan()
+                        If Checkベタ基礎接地圧算定.Checked = True Then
+                            Call Call_Cad(1016)
+                            Call Me.ma.keisan()
+                            If Checkベタ基礎基礎スラブ算定.Checked = False And _
+                            Checkベタ基礎基礎梁算定.Checked = False And _
+                            Checkベタ基礎人通口算定.Checked = False Then
+
+                                bip = 100 '印刷番号を設定
+                                bix = 1
+                                bjc = 1
+                                biy = 0
+                                biz = 0
+                                bja = 0
+                                bjb = 0
+
+                                ma.mh.ベタ基礎印刷NO = 1
+                                ma.mh.ベタ基礎印刷MMkai = 1
+                                '印刷ダイアログのみ表示
+                                Me.PrintPreviewDialog1.Document = Me.PrintDocument2
+                                e.HasMorePages = False '１つ印刷時
+                                Exit Sub
+                            Else
+                                bix = 1
+                                bip = bip + 1
+                                ma.mh.ベタ基礎印刷MMkai = bix
+                                ma.mh.ベタ基礎印刷NO = bip
+                                e.HasMorePages = True 'リスト印刷時
+                                Exit Sub
+                            End If
+                        Else
+                            bix = 1
+                            bip = bip + 1
+                            ma.mh.ベタ基礎印刷MMkai = bix
+                            ma.mh.ベタ基礎印刷NO = bip
+                        End If
+                    Case 7
+                        If tDefaultFonttS IsNot Nothing Then
+                            '印刷ボタンを無効にする
+                            tDefaultFonttS.Items(ma.ml.obc).Enabled = False
+                        End If
+
+                        Call Me.ma.keisan()
+                        If Checkベタ基礎基礎スラブ算定.Checked = True Then
+                            Call Call_Cad(1017)
+                            Call Me.ma.keisan()
+                            ' While bix is above 1 after Call_Cad and keisan, bip stays unchanged
+                            ' and the next call runs this case again. The end test runs only once
+                            ' bix is 1.
+                            If bix > 1 Then
+                                e.HasMorePages = True 'リスト印刷時
+                            ElseIf Checkベタ基礎基礎梁算定.Checked = False And _
+                            Checkベタ基礎人通口算定.Checked = False Then
+
+                                bip = 100 '印刷番号を設定
+                                bix = 1
+                                bjc = 1
+                                biy = 0
+                                biz = 0
+                                bja = 0
+                                bjb = 0
+
+                                ma.mh.ベタ基礎印刷NO = 1
+                                ma.mh.ベタ基礎印刷MMkai = 1
+                                '印刷ダイアログのみ表示
+                                Me.PrintPreviewDialog1.Document = Me.PrintDocument2
+                                e.HasMorePages = False '１つ印刷時
+                            Else
+                                bix = 1
+                                bip = bip + 1
+                                ma.mh.ベタ基礎印刷MMkai = bix
+                                ma.mh.ベタ基礎印刷NO = bip
+                                e.HasMorePages = True 'リスト印刷時
+                            End If
+                            Exit Sub
+                        Else
+                            bix = 1
+                            bip = bip + 1
+                            ma.mh.ベタ基礎印刷MMkai = bix
+                            ma.mh.ベタ基礎印刷NO = bip
+                        End If
+                    Case 8
+                        If tDefaultFonttS IsNot Nothing Then
+                            '印刷ボタンを無効にする
+                            tDefaultFonttS.Items(ma.ml.obc).Enabled = False
+                        End If
+
+                        Call Me.ma.keisan()
+                        If Checkベタ基礎基礎梁算定.Checked = True Then
+                            Call Call_Cad(1018)
+                            Call Me.ma.keisan()
+                            ' Same continuation rule as the slab case: bix above 1 keeps bip at 8.
+                            If bix > 1 Then
+                                e.HasMorePages = True 'リスト印刷時
+                            ElseIf Checkベタ基礎人通口算定.Checked = False Then
+
+                                ' This end does not reassign PrintPreviewDialog1.Document, unlike
+                                ' the ends in the earlier cases.
+                                bip = 100 '印刷番号を設定
+                                bix = 1
+                                bjc = 1
+                                biy = 0
+                                biz = 0
+                                bja = 0
+                                bjb = 0
+
+                                ma.mh.ベタ基礎印刷NO = 1
+                                ma.mh.ベタ基礎印刷MMkai = 1
+                                e.HasMorePages = False '１つ印刷時
+                            Else
+                                bix = 1
+                                bip = bip + 1
+                                ma.mh.ベタ基礎印刷MMkai = bix
+                                ma.mh.ベタ基礎印刷NO = bip
+                                e.HasMorePages = True 'リスト印刷時
+                            End If
+                            Exit Sub
+                        Else
+                            bix = 1
+                            bip = bip + 1
+                            ma.mh.ベタ基礎印刷MMkai = bix
+                            ma.mh.ベタ基礎印刷NO = bip
+                        End If
+                    ' The access-opening page is the last section and this case does not touch the
+                    ' ToolStrip. The report ends as soon as bix is 1.
+                    Case 9
+                        If Checkベタ基礎人通口算定.Checked = True Then
+                            lz.md.Forms.maincad.プリンタベタ基礎人通口出力(e.Graphics)
+                            If bix = 1 Then
+                                bip = 100 '印刷番号を設定
+                                bix = 1
+                                bjc = 1
+                                biy = 0
+                                biz = 0
+                                bja = 0
+                                bjb = 0
+
+                                ma.mh.ベタ基礎印刷NO = 1
+                                ma.mh.ベタ基礎印刷MMkai = 1
+                                e.HasMorePages = False '１つ印刷時
+                                Exit Sub
+                            Else
+                                ' With bix above 1, bip is kept and the next call draws this case
+                                ' again.
+                                e.HasMorePages = True 'リスト印刷時
+                                Exit Sub
+                            End If
+                        Else
+                            ' If this box is off, reaching the last section still ends the report
+                            ' with the full reset.
+                            bip = 100 '印刷番号を設定
+                            bix = 1
+                            bjc = 1
+                            biy = 0
+                            biz = 0
+                            bja = 0
+                            bjb = 0
+
+                            ma.mh.ベタ基礎印刷NO = 1
+                            ma.mh.ベタ基礎印刷MMkai = 1
+                            e.HasMorePages = False '１つ印刷時
+                            Exit Sub
+                        End If
+                End Select
+
+            Else
+
+                ' Short sequence for Kaidate 0: 0 cover, 2 plans, 3 simplified weight, 4 shear
+                ' through プリンタ計算量入力, then 5 to 9 as in the full sequence. bip is set to fixed
+                ' numbers here rather than incremented.
+                Select Case bip
+                    Case 0
+                        If tDefaultFonttS IsNot Nothing Then
+                            '印刷ボタンを無効にする
+                            tDefaultFonttS.Items(ma.ml.obc).Enabled = False
+                        End If
+
+                        '40 ベタ基礎地盤表紙出力
+                        If Me.Checkベタ基礎表紙.Checked = True Then
+                            lz.md.Forms.maincad.表紙作成(e.Graphics)
+                            If Me.Checkベタ基礎面積長さ.Checked = False And _
+                                Checkベタ基礎建物重量.Checked = False And _
+                                Checkベタ基礎層せん断力.Checked = False And _
+                                Checkベタ基礎水平荷重算定.Checked = False And _
+                                Checkベタ基礎接地圧算定.Checked = False And _
+                                Checkベタ基礎基礎スラブ算定.Checked = False And _
+                                Checkベタ基礎基礎梁算定.Checked = False And _
+                                Checkベタ基礎人通口算定.Checked = False Then
+
+                                bip = 100 '印刷番号を設定
+                                bix = 1
+                                bjc = 1
+                                biy = 0
+                                biz = 0
+                                bja = 0
+                                bjb = 0
+
+                                ma.mh.ベタ基礎印刷NO = 1
+                                ma.mh.ベタ基礎印刷MMkai = 1
+
+
+                                '印刷ダイアログのみ表示
+                                Me.PrintPreviewDialog1.Document = Me.PrintDocument2
+
+                                e.HasMorePages = False '１つ印刷時
+                                Exit Sub
+                            Else
+                                ' bip goes straight to 2, so Case 1 is never entered from the
+                                ' cover.
+                                bip = 2
+                                ma.mh.ベタ基礎印刷NO = 2
+                                ma.mh.ベタ基礎印刷MMkai = 1
+                                e.HasMorePages = True 'リスト印刷時
+                                Exit Sub
+                            End If
+                        Else
+                            bip = 2
+                            ma.mh.ベタ基礎印刷NO = 2
+                            ma.mh.ベタ基礎印刷MMkai = 1
+                        End If
+
+                    ' This case has no code. A call with bip 1 draws nothing and leaves the
+                    ' counters as they are.
+                    Case 1
+                    Case 2
+                        If tDefaultFonttS IsNot Nothing Then
+                            '印刷ボタンを無効にする
+                            tDefaultFonttS.Items(ma.ml.obc).Enabled = False
+                        End If
+
+                        ' In this sequence the plans are one sheet, and bix is not changed.
+                        If Me.Checkベタ基礎面積長さ.Checked = True Then
+                            lz.md.Forms.maincad.ヘッダー01作図(e.Graphics)
+                            lz.md.Forms.maincad.平面図凡例作図(e.Graphics)
+                            lz.md.Forms.maincad.グリッド作図(e.Graphics)
+                            lz.md.Forms.maincad.一般床作図(e.Graphics)
+
+                            If Me.Checkベタ基礎建物重量.Checked = False And _
+     Me.Checkベタ基礎層せん断力.Checked = False And Me.Checkベタ基礎水平荷重算定.Checked = False And _
+     Me.Checkベタ基礎接地圧算定.Checked = False And Me.Checkベタ基礎基礎スラブ算定.Checked = False And _
+     Me.Checkベタ基礎基礎梁算定.Checked = False And _
+                        Me.Checkベタ基礎人通口算定.Checked = False Then
+
+                                bip = 100 '印刷番号を設定
+                                bix = 1
+                                bjc = 1
+                                biy = 0
+                                biz = 0
+                                bja = 0
+                                bjb = 0
+
+                                ma.mh.ベタ基礎印刷NO = 1
+                                ma.mh.ベタ基礎印刷MMkai = 1
+
+
+                                '印刷ダイアログのみ表示
+                                Me.PrintPreviewDialog1.Document = Me.PrintDocument2
+
+                                e.HasMorePages = False '１つ印刷時
+                                Exit Sub
+                            Else
+                                bip = 3
+                                ma.mh.ベタ基礎印刷NO = 3
+                                ma.mh.ベタ基礎印刷MMkai = 1
+                                e.HasMorePages = True 'リスト印刷時
+                                Exit Sub
+                            End If
+                        Else
+                            bip = 3
+                            ma.mh.ベタ基礎印刷NO = 3
+                            ma.mh.ベタ基礎印刷MMkai = 1
+                        End If
+                    Case 3
+                        If tDefaultFonttS IsNot Nothing Then
+                            '印刷ボタンを無効にする
+                            tDefaultFonttS.Items(ma.ml.obc).Enabled = False
+                        End If
+
+                        Call Me.ma.keisan()
+                        If Checkベタ基礎建物重量.Checked = True Then
+                            ' The simplified weight routine is used here, in place of
+                            ' プリンタベタ基礎地耐力出力 from the full sequence.
+                            lz.md.Forms.maincad.プリンタ簡易ベタ基礎地耐力出力(e.Graphics)
+                            If Checkベタ基礎層せん断力.Checked = False And _
+         Checkベタ基礎水平荷重算定.Checked = False And _
+         Checkベタ基礎接地圧算定.Checked = False And _
+         Checkベタ基礎基礎スラブ算定.Checked = False And _
+         Checkベタ基礎基礎梁算定.Checked = False And _
+         Checkベタ基礎人通口算定.Checked = False Then
+
+                                bip = 100 '印刷番号を設定
+                                bix = 1
+                                bjc = 1
+                                biy = 0
+                                biz = 0
+                                bja = 0
+                                bjb = 0
+
+                                ma.mh.ベタ基礎印刷NO = 1
+                                ma.mh.ベタ基礎印刷MMkai = 1
+
+
+                                '印刷ダイアログのみ表示
+                                Me.PrintPreviewDialog1.Document = Me.PrintDocument2
+
+                                e.HasMorePages = False '１つ印刷時
+                                Exit Sub
+                            Else
+                                bip = 4
+                                ma.mh.ベタ基礎印刷NO = 4
+                                ma.mh.ベタ基礎印刷MMkai = 1
+                                e.HasMorePages = True 'リスト印刷時
+                                Exit Sub
+                            End If
+
+                        Else
+                            bip = 4
+                            ma.mh.ベタ基礎印刷NO = 4
+                            ma.mh.ベタ基礎印刷MMkai = 1
+                        End If
+                    Case 4
+                        If tDefaultFonttS IsNot Nothing Then
+                            '印刷ボタンを無効にする
+                            tDefaultFonttS.Items(ma.ml.obc).Enabled = False
+                        End If
+
+                        Call Me.ma.keisan()
+                        If Checkベタ基礎層せん断力.Checked = True Then
+                            ' Shear uses プリンタ計算量入力 here instead of Call_Cad(1013). No Graphics
+                            ' object is passed to it.
+                            lz.md.Forms.maincad.プリンタ計算量入力()
+                            Call Me.ma.keisan()
+                            If _
+                                         Checkベタ基礎水平荷重算定.Checked = False And _
+                            Checkベタ基礎接地圧算定.Checked = False And _
+                            Checkベタ基礎基礎スラブ算定.Checked = False And _
+                            Checkベタ基礎基礎梁算定.Checked = False And _
+                            Checkベタ基礎人通口算定.Checked = False Then
+
+                                ' Unlike the full sequence, the shear page ends with bip 100 and
+                                ' the document switch.
+                                bip = 100 '印刷番号を設定
+                                bix = 1
+                                bjc = 1
+                                biy = 0
+                                biz = 0
+                                bja = 0
+                                bjb = 0
+
+                                ma.mh.ベタ基礎印刷NO = 1
+                                ma.mh.ベタ基礎印刷MMkai = 1
+
+
+                                '印刷ダイアログのみ表示
+                                Me.PrintPreviewDialog1.Document = Me.PrintDocument2
+
+                                e.HasMorePages = False '１つ印刷時
+                                Exit Sub
+                            Else
+                                bip = 5
+                                ma.mh.ベタ基礎印刷NO = 5
+                                ma.mh.ベタ基礎印刷MMkai = 1
+                                e.HasMorePages = True 'リスト印刷時
+                                Exit Sub
+                            End If
+                        Else
+                            bip = 5
+                            ma.mh.ベタ基礎印刷NO = 5
+                            ma.mh.ベタ基礎印刷MMkai = 1
+                        End If
+
+                    Case 5
+                        If tDefaultFonttS IsNot Nothing Then
+                            '印刷ボタンを無効にする
+                            tDefaultFonttS.Items(ma.ml.obc).Enabled = False
+                        End If
+
+                        Call Me.ma.keisan()
+                        If Checkベタ基礎水平荷重算定.Checked = True Then
+                            Me.Call_Cad(1015)
+                            Call Me.ma.keisan()
+                            If Checkベタ基礎接地圧算定.Checked = False And _
+                            Checkベタ基礎基礎スラブ算定.Checked = False And _
+                            Checkベタ基礎基礎梁算定.Checked = False And _
+                            Checkベタ基礎人通口算定.Checked = False Then
+
+                                bip = 100 '印刷番号を設定
+                                bix = 1
+                                bjc = 1
+                                biy = 0
+                                biz = 0
+                                bja = 0
+                                bjb = 0
+
+                                ma.mh.ベタ基礎印刷NO = 1
+                                ma.mh.ベタ基礎印刷MMkai = 1
+
+
+                                '印刷ダイアログのみ表示
+                                Me.PrintPreviewDialog1.Document = Me.PrintDocument2
+
+                                e.HasMorePages = False '１つ印刷時
+                                Exit Sub
+                            Else
+                                bip = 6
+                                ma.mh.ベタ基礎印刷NO = 6
+                                ma.mh.ベタ基礎印刷MMkai = 1
+                                e.HasMorePages = True 'リスト印刷時
+                                Exit Sub
+                            End If
+                        Else
+                            bip = 6
+                            ma.mh.ベタ基礎印刷NO = 6
+                            ma.mh.ベタ基礎印刷MMkai = 1
+                        End If
+
+                    Case 6
+                        If tDefaultFonttS IsNot Nothing Then
+                            '印刷ボタンを無効にする
+                            tDefaultFonttS.Items(ma.ml.obc).Enabled = False
+                        End If
+
+                        Call Me.ma.keisan()
+                        If Checkベタ基礎接地圧算定.Checked = True Then
+                            Call Call_Cad(1016)
+                            Call Me.ma.keisan()
+                            If Checkベタ基礎基礎スラブ算定.Checked = False And _
+                            Checkベタ基礎基礎梁算定.Checked = False And _
+                            Checkベタ基礎人通口算定.Checked = False Then
+
+                                bip = 100 '印刷番号を設定
+                                bix = 1
+                                bjc = 1
+                                biy = 0
+                                biz = 0
+                                bja = 0
+                                bjb = 0
+
+                                ma.mh.ベタ基礎印刷NO = 1
+                                ma.mh.ベタ基礎印刷MMkai = 1
+
+
+                                '印刷ダイアログのみ表示
+                                Me.PrintPreviewDialog1.Document = Me.PrintDocument2
+
+                                e.HasMorePages = False '１つ印刷時
+                                Exit Sub
+                            Else
+                                bip = 7
+                                ma.mh.ベタ基礎印刷NO = 7
+                                ma.mh.ベタ基礎印刷MMkai = 1
+                                e.HasMorePages = True 'リスト印刷時
+                                Exit Sub
+                            End If
+                        Else
+
+                            bip = 7
+                            ma.mh.ベタ基礎印刷NO = 7
+                            ma.mh.ベタ基礎印刷MMkai = 1
+                        End If
+                    Case 7
+                        If tDefaultFonttS IsNot Nothing Then
+                            '印刷ボタンを無効にする
+                            tDefaultFonttS.Items(ma.ml.obc).Enabled = False
+                        End If
+
+                        Call Me.ma.keisan()
+                        If Checkベタ基礎基礎スラブ算定.Checked = True Then
+                            Call Call_Cad(1017)
+                            Call Me.ma.keisan()
+                            ' The continuation check returns before the end test. This has the
+                            ' same effect as the ElseIf form used in the full sequence.
+                            If bix > 1 Then
+                                e.HasMorePages = True 'リスト印刷時
+                                Exit Sub
+                            End If
+
+                            If Checkベタ基礎基礎梁算定.Checked = False And _
+                            Checkベタ基礎人通口算定.Checked = False Then
+
+                                bip = 100 '印刷番号を設定
+                                bix = 1
+                                bjc = 1
+                                biy = 0
+                                biz = 0
+                                bja = 0
+                                bjb = 0
+
+                                ma.mh.ベタ基礎印刷NO = 1
+                                ma.mh.ベタ基礎印刷MMkai = 1
+
+                                '印刷ダイアログのみ表示
+                                Me.PrintPreviewDialog1.Document = Me.PrintDocument2
+
+                                e.HasMorePages = False '１つ印刷時
+                            Else
+                                bip = 8
+                                ma.mh.ベタ基礎印刷NO = 8
+                                ma.mh.ベタ基礎印刷MMkai = 1
+                                e.HasMorePages = True 'リスト印刷時
+                            End If
+                            Exit Sub
+                        Else
+                            bip = 8
+                            ma.mh.ベタ基礎印刷NO = 8
+                            ma.mh.ベタ基礎印刷MMkai = 1
+                        End If
+                    Case 8
+                        If tDefaultFonttS IsNot Nothing Then
+                            '印刷ボタンを無効にする
+                            tDefaultFonttS.Items(ma.ml.obc).Enabled = False
+                        End If
+
+                        Call Me.ma.keisan()
+                        If Checkベタ基礎基礎梁算定.Checked = True Then
+                            Call Call_Cad(1018)
+                            Call Me.ma.keisan()
+                            If bix > 1 Then
+                                e.HasMorePages = True 'リスト印刷時
+                                Exit Sub
+                            End If
+
+                            ' This end leaves PrintPreviewDialog1.Document as it is.
+                            If Checkベタ基礎人通口算定.Checked = False Then
+                                bip = 100 '印刷番号を設定
+                                bix = 1
+                                bjc = 1
+                                biy = 0
+                                biz = 0
+                                bja = 0
+                                bjb = 0
+
+                                ma.mh.ベタ基礎印刷NO = 1
+                                ma.mh.ベタ基礎印刷MMkai = 1
+
+                                e.HasMorePages = False '１つ印刷時
+
+                            Else
+                                bip = 9
+                                ma.mh.ベタ基礎印刷NO = 9
+                                ma.mh.ベタ基礎印刷MMkai = 1
+                                e.HasMorePages = True 'リスト印刷時
+                            End If
+                            Exit Sub
+                        Else
+                            bip = 9
+                            ma.mh.ベタ基礎印刷NO = 9
+                            ma.mh.ベタ基礎印刷MMkai = 1
+                        End If
+                    Case 9
+                        If Checkベタ基礎人通口算定.Checked = True Then
+                            lz.md.Forms.maincad.プリンタベタ基礎人通口出力(e.Graphics)
+                            ' With bix above 1, HasMorePages is True and bip stays at 9. The call
+                            ' then leaves through the Exit Sub after the Select.
+                            If bix = 1 Then
+                                bip = 100 '印刷番号を設定
+                                bix = 1
+                                bjc = 1
+                                biy = 0
+                                biz = 0
+                                bja = 0
+                                bjb = 0
+
+                                ma.mh.ベタ基礎印刷NO = 1
+                                ma.mh.ベタ基礎印刷MMkai = 1
+                                e.HasMorePages = False '１つ印刷時
+                                Exit Sub
+                            Else
+                                e.HasMorePages = True 'リスト印刷時
+                            End If
+                        Else
+                            bip = 100 '印刷番号を設定
+                            bix = 1
+                            bjc = 1
+                            biy = 0
+                            biz = 0
+                            bja = 0
+                            bjb = 0
+
+                            ma.mh.ベタ基礎印刷NO = 1
+                            ma.mh.ベタ基礎印刷MMkai = 1
+                            e.HasMorePages = False '１つ印刷時
+                        End If
+
+                End Select
+            End If
+
+        ElseIf ma.mh.Kaidate = 1 Then
+            ' The full sequence for Kaidate 1 is one step longer: 0 cover, 1 and 2 plans, 3 and 4
+            ' building weight, 5 shear, 6 horizontal load, 7 ground pressure, 8 slab, 9 beam, 10
+            ' access opening.
+            If Me.ma.mh.KeisanHoho = 11 And Me.ma.mh.建物重量選択Chk = True Then
+
+                Select Case bip
+
+                    Case 0
+                        If tDefaultFonttS IsNot Nothing Then
+                            '印刷ボタンを無効にする
+                            tDefaultFonttS.Items(ma.ml.obc).Enabled = False
+                        End If
+
+                        '40 ベタ基礎地盤表紙出力
+                        If Me.Checkベタ基礎表紙.Checked = True Then
+                            lz.md.Forms.maincad.表紙作成(e.Graphics)
+                            If Me.Checkベタ基礎面積長さ.Checked = False And _
+                                Checkベタ基礎建物重量.Checked = False And _
+                                Checkベタ基礎層せん断力.Checked = False And _
+                                Checkベタ基礎水平荷重算定.Checked = False And _
+                                Checkベタ基礎接地圧算定.Checked = False And _
+                                Checkベタ基礎基礎スラブ算定.Checked = False And _
+                                Checkベタ基礎基礎梁算定.Checked = False And _
+                                Checkベタ基礎人通口算定.Checked = False Then
+
+                                bip = 100 '印刷番号を設定
+                                bix = 1
+                                bjc = 1
+                                biy = 0
+                                biz = 0
+                                bja = 0
+                                bjb = 0
+
+                                ma.mh.ベタ基礎印刷NO = 1
+                                ma.mh.ベタ基礎印刷MMkai = 1
+                                '印刷ダイアログのみ表示
+                                Me.PrintPreviewDialog1.Document = Me.PrintDocument2
+                                e.HasMorePages = False '１つ印刷時
+                                Exit Sub
+                            Else
+                                bix = 1
+                                bip = bip + 1
+                                ma.mh.ベタ基礎印刷MMkai = bix
+                                ma.mh.ベタ基礎印刷NO = bip
+                                e.HasMorePages = True 'リスト印刷時
+                                Exit Sub
+                            End If
+                        Else
+                            bix = 1
+                            bip = bip + 1
+                            ma.mh.ベタ基礎印刷MMkai = bix
+                            ma.mh.ベタ基礎印刷NO = bip
+                        End If
+
+                    Case 1
+                        If tDefaultFonttS IsNot Nothing Then
+                            '印刷ボタンを無効にする
+                            tDefaultFonttS.Items(ma.ml.obc).Enabled = False
+                        End If
+
+                        If Me.Checkベタ基礎面積長さ.Checked = True Then
+                            lz.md.Forms.maincad.ヘッダー01作図(e.Graphics)
+                            lz.md.Forms.maincad.平面図凡例作図(e.Graphics)
+                            lz.md.Forms.maincad.グリッド作図(e.Graphics)
+                            lz.md.Forms.maincad.一般床作図(e.Graphics)
+                            ' For Kaidate 1 this case draws three sheets, with bix going 1, then
+                            ' 2, then 4. After that, bip moves to 2 and bix returns to 1.
+                            If bix = 1 Then
+                                bix = 2
+                                ma.mh.ベタ基礎印刷MMkai = bix
+                                e.HasMorePages = True '１つ印刷時
+                                Exit Sub
+                            ElseIf bix = 2 Then
+                                bix = 4
+                                ma.mh.ベタ基礎印刷MMkai = bix
+                                e.HasMorePages = True '１つ印刷時
+                                Exit Sub
+                            ElseIf bix = 4 Then
+                                bix = 1
+                                bip = bip + 1
+                                ma.mh.ベタ基礎印刷MMkai = bix
+                                ma.mh.ベタ基礎印刷NO = bip
+                                e.HasMorePages = True '１つ印刷時
+                            End If
+                            Exit Sub
+                        Else
+                            bix = 1
+                            ' With the plans off, bip goes up by 2 and skips Case 2, which tests
+                            ' the same box.
+                            bip = bip + 2
+                            ma.mh.ベタ基礎印刷MMkai = bix
+                            ma.mh.ベタ基礎印刷NO = bip
+                        End If
+
+                    Case 2
+                        If tDefaultFonttS IsNot Nothing Then
+                            '印刷ボタンを無効にする
+                            tDefaultFonttS.Items(ma.ml.obc).Enabled = False
+                        End If
+
+                        If Me.Checkベタ基礎面積長さ.Checked = True Then
+                            lz.md.Forms.maincad.ヘッダー01作図(e.Graphics)
+                            lz.md.Forms.maincad.平面図凡例作図(e.Graphics)
+                            lz.md.Forms.maincad.グリッド作図(e.Graphics)
+                            lz.md.Forms.maincad.一般床作図(e.Graphics)
+                            ' Case 2 here draws with bix 1 and then bix 2 before the end test. It
+                            ' never sets bix to 4.
+                            If bix = 1 Then
+                                bix = 2
+                                ma.mh.ベタ基礎印刷MMkai = bix
+                                e.HasMorePages = True '１つ印刷時
+                                Exit Sub
+                            ElseIf Me.Checkベタ基礎建物重量.Checked = False And _
+                                Me.Checkベタ基礎層せん断力.Checked = False And _
+                                Me.Checkベタ基礎水平荷重算定.Checked = False And _
+                                Me.Checkベタ基礎接地圧算定.Checked = False And _
+                                Me.Checkベタ基礎基礎スラブ算定.Checked = False And _
+                                Me.Checkベタ基礎基礎梁算定.Checked = False And _
+                                Me.Checkベタ基礎人通口算定.Checked = False Then
+
+                                bip = 100 '印刷番号を設定
+                                bix = 1
+                                bjc = 1
+                                biy = 0
+                                biz = 0
+                                bja = 0
+                                bjb = 0
+
+                                ma.mh.ベタ基礎印刷NO = 1
+                                ma.mh.ベタ基礎印刷MMkai = 1
+                                '印刷ダイアログのみ表示
+                                Me.PrintPreviewDialog1.Document = Me.PrintDocument2
+                                e.HasMorePages = False '１つ印刷時
+                                Exit Sub
+                            Else
+                                bix = 1
+                                bip = bip + 1
+                                ma.mh.ベタ基礎印刷MMkai = bix
+                                ma.mh.ベタ基礎印刷NO = bip
+                                e.HasMorePages = True 'リスト印刷時
+                                Exit Sub
+                            End If
+                        Else
+                            bix = 1
+                            bip = bip + 1
+                            ma.mh.ベタ基礎印刷MMkai = bix
+                            ma.mh.ベタ基礎印刷NO = bip
+                        End If
+                    Case 3
+                        If tDefaultFonttS IsNot Nothing Then
+                            '印刷ボタンを無効にする
+                            tDefaultFonttS.Items(ma.ml.obc).Enabled = False
+                        End If
+
+                        Call Me.ma.keisan()
+                        If Checkベタ基礎建物重量.Checked = True Then
+                            lz.md.Forms.maincad.プリンタベタ基礎地耐力出力(e.Graphics)
+                            ' With the box on, the weight page in Case 3 always continues to bip 4
+                            ' with HasMorePages True. ベタ基礎印刷NO is set to 5, one above bip.
+                            bix = 1
+                            bip = bip + 1
+                            ma.mh.ベタ基礎印刷MMkai = bix
+                            ma.mh.ベタ基礎印刷NO = 5
+                            e.HasMorePages = True 'リスト印刷時
+                            Exit Sub
+                        Else
+                            ' With the box off, bip jumps to 5 and skips Case 4, which tests the
+                            ' same box.
+                            bix = 1
+                            bip = 5
+                            ma.mh.ベタ基礎印刷MMkai = bix
+                            ma.mh.ベタ基礎印刷NO = bip
+                        End If
+                    Case 4
+                        If tDefaultFonttS IsNot Nothing Then
+                            '印刷ボタンを無効にする
+                            tDefaultFonttS.Items(ma.ml.obc).Enabled = False
+                        End If
+
+                        Call Me.ma.keisan()
+                        If Checkベタ基礎建物重量.Checked = True Then
+                            lz.md.Forms.maincad.プリンタベタ基礎地耐力出力(e.Graphics)
+                            If Checkベタ基礎層せん断力.Checked = False And _
+         Checkベタ基礎水平荷重算定.Checked = False And _
+         Checkベタ基礎接地圧算定.Checked = False And _
+         Checkベタ基礎基礎スラブ算定.Checked = False And _
+         Checkベタ基礎基礎梁算定.Checked = False And _
+         Checkベタ基礎人通口算定.Checked = False Then
+
+                                bip = 100 '印刷番号を設定
+                                bix = 1
+                                bjc = 1
+                                biy = 0
+                                biz = 0
+                                bja = 0
+                                bjb = 0
+
+                                ma.mh.ベタ基礎印刷NO = 1
+                                ma.mh.ベタ基礎印刷MMkai = 1
+                                '印刷ダイアログのみ表示
+                                Me.PrintPreviewDialog1.Document = Me.PrintDocument2
+                                e.HasMorePages = False '１つ印刷時
+                                Exit Sub
+                            Else
+                                bix = 1
+                                bip = bip + 1
+                                ma.mh.ベタ基礎印刷MMkai = bix
+                                ma.mh.ベタ基礎印刷NO = bip
+                                e.HasMorePages = True 'リスト印刷時
+                                Exit Sub
+                            End If
+                        Else
+                            ' From here, bip and ベタ基礎印刷NO are equal again, because this path and
+                            ' the continue path both copy bip.
+                            bix = 1
+                            bip = bip + 1
+                            ma.mh.ベタ基礎印刷MMkai = bix
+                            ma.mh.ベタ基礎印刷NO = bip
+                        End If
+                    Case 5
+                        If tDefaultFonttS IsNot Nothing Then
+                            '印刷ボタンを無効にする
+                            tDefaultFonttS.Items(ma.ml.obc).Enabled = False
+                        End If
+
+                        Call Me.ma.keisan()
+                        If Checkベタ基礎層せん断力.Checked = True Then
+                            Call Call_Cad(1013)
+                            Call Me.ma.keisan()
+                            If _
+                                         Checkベタ基礎水平荷重算定.Checked = False And _
+                            Checkベタ基礎接地圧算定.Checked = False And _
+                            Checkベタ基礎基礎スラブ算定.Checked = False And _
+                            Checkベタ基礎基礎梁算定.Checked = False And _
+                            Checkベタ基礎人通口算定.Checked = False Then
+
+                                ' Same end as Case 4 of the Kaidate 0 full sequence: bip 0, bjc 0,
+                                ' ベタ基礎印刷頁 cleared, and no document switch.
+                                bip = 0 '印刷番号を設定
+                                bix = 1
+                                bjc = 0
+                                biy = 0
+                                biz = 0
+                                bja = 0
+                                bjb = 0
+
+                                ma.mh.ベタ基礎印刷NO = 1
+                                ma.mh.ベタ基礎印刷MMkai = 1
+                                ma.mh.ベタ基礎印刷頁 = 0
+
+                                e.HasMorePages = False '１つ印刷時
+                                Exit Sub
+                            Else
+                                bix = 1
+                                bip = bip + 1
+                                ma.mh.ベタ基礎印刷MMkai = bix
+                                ' From Case 5 on, ベタ基礎印刷NO is incremented on its own instead of
+                                ' copied from bip. It matches bip only if it matched on entry; for
+                                ' example, bip 5 with NO 5 becomes bip 6 with NO 6.
+                                ma.mh.ベタ基礎印刷NO = ma.mh.ベタ基礎印刷NO + 1
+                                e.HasMorePages = True 'リスト印刷時
+                                Exit Sub
+                            End If
+                        Else
+                            bix = 1
+                            bip = bip + 1
+                            ma.mh.ベタ基礎印刷MMkai = bix
+                            ma.mh.ベタ基礎印刷NO = ma.mh.ベタ基礎印刷NO + 1
+                        End If
+                    Case 6
+                        If tDefaultFonttS IsNot Nothing Then
+                            '印刷ボタンを無効にする
+                            tDefaultFonttS.Items(ma.ml.obc).Enabled = False
+                        End If
+
+                        ' Cases 6 and 8 call ma.kijl before the tick box test, where the
+                        ' neighbouring cases call ma.keisan.
+                        Call Me.ma.kijl()
+                        If Checkベタ基礎水平荷重算定.Checked = True Then
+                            Me.Call_Cad(1015)
+                            Call Me.ma.keisan()
+                            If Checkベタ基礎接地圧算定.Checked = False And _
+                            Checkベタ基礎基礎スラブ算定.Checked = False And _
+                            Checkベタ基礎基礎梁算定.Checked = False And _
+                            Checkベタ基礎人通口算定.Checked = False Then
+
+                                bip = 100 '印刷番号を設定
+                                bix = 1
+                                bjc = 1
+                                biy = 0
+                                biz = 0
+                                bja = 0
+                                bjb = 0
+
+                                ma.mh.ベタ基礎印刷NO = 1
+                                ma.mh.ベタ基礎印刷MMkai = 1
+                                '印刷ダイアログのみ表示
+                                Me.PrintPreviewDialog1.Document = Me.PrintDocument2
+                                e.HasMorePages = False '１つ印刷時
+                                Exit Sub
+                            Else
+                                bix = 1
+                                bip = bip + 1
+                                ma.mh.ベタ基礎印刷MMkai = bix
+                                ma.mh.ベタ基礎印刷NO = ma.mh.ベタ基礎印刷NO + 1
+                                e.HasMorePages = True 'リスト印刷時
+                                Exit Sub
+                            End If
+                        Else
+                            bix = 1
+                            bip = bip + 1
+                            ma.mh.ベタ基礎印刷MMkai = bix
+                            ma.mh.ベタ基礎印刷NO = ma.mh.ベタ基礎印刷NO + 1
+                        End If
+                    Case 7
+                        If tDefaultFonttS IsNot Nothing Then
+                            '印刷ボタンを無効にする
+                            tDefaultFonttS.Items(ma.ml.obc).Enabled = False
+                        End If
+
+                        Call Me.ma.keisan()
+                        If Checkベタ基礎接地圧算定.Checked = True Then
+                            Call Call_Cad(1016)
+                            Call Me.ma.keisan()
+                            If Checkベタ基礎基礎スラブ算定.Checked = False And _
+                            Checkベタ基礎基礎梁算定.Checked = False And _
+                            Checkベタ基礎人通口算定.Checked = False Then
+
+                                bip = 100 '印刷番号を設定
+                                bix = 1
+                                bjc = 1
+                                biy = 0
+                                biz = 0
+                                bja = 0
+                                bjb = 0
+
+                                ma.mh.ベタ基礎印刷NO = 1
+                                ma.mh.ベタ基礎印刷MMkai = 1
+                                '印刷ダイアログのみ表示
+                                Me.PrintPreviewDialog1.Document = Me.PrintDocument2
+                                e.HasMorePages = False '１つ印刷時
+                                Exit Sub
+                            Else
+                                bix = 1
+                                bip = bip + 1
+                                ma.mh.ベタ基礎印刷MMkai = bix
+                                ma.mh.ベタ基礎印刷NO = ma.mh.ベタ基礎印刷NO + 1
+                                e.HasMorePages = True 'リスト印刷時
+                                Exit Sub
+                            End If
+                        Else
+                            bix = 1
+                            bip = bip + 1
+                            ma.mh.ベタ基礎印刷MMkai = bix
+                            ma.mh.ベタ基礎印刷NO = ma.mh.ベタ基礎印刷NO + 1
+                        End If
+                    Case 8
+                        If tDefaultFonttS IsNot Nothing Then
+                            '印刷ボタンを無効にする
+                            tDefaultFonttS.Items(ma.ml.obc).Enabled = False
+                        End If
+
+                        Call Me.ma.kijl()
+                        If Checkベタ基礎基礎スラブ算定.Checked = True Then
+                            Call Call_Cad(1017)
+                            Call Me.ma.keisan()
+                            ' While bix is above 1, bip stays at 8 and the next call redraws the
+                            ' slab case.
+                            If bix > 1 Then
+                                e.HasMorePages = True 'リスト印刷時
+                                Exit Sub
+                            ElseIf Checkベタ基礎基礎梁算定.Checked = False And _
+                            Checkベタ基礎人通口算定.Checked = False Then
+
+                                bip = 100 '印刷番号を設定
+                                bix = 1
+                                bjc = 1
+                                biy = 0
+                                biz = 0
+                                bja = 0
+                                bjb = 0
+
+                                ma.mh.ベタ基礎印刷NO = 1
+                                ma.mh.ベタ基礎印刷MMkai = 1
+                                '印刷ダイアログのみ表示
+                                Me.PrintPreviewDialog1.Document = Me.PrintDocument2
+                                e.HasMorePages = False '１つ印刷時
+                            Else
+                                bix = 1
+                                bip = bip + 1
+                                ma.mh.ベタ基礎印刷MMkai = bix
+                                ma.mh.ベタ基礎印刷NO = ma.mh.ベタ基礎印刷NO + 1
+                                e.HasMorePages = True 'リスト印刷時
+                            End If
+                            Exit Sub
+                        Else
+                            bix = 1
+                            bip = bip + 1
+                            ma.mh.ベタ基礎印刷MMkai = bix
+                            ma.mh.ベタ基礎印刷NO = ma.mh.ベタ基礎印刷NO + 1
+                        End If
+                    Case 9
+                        If tDefaultFonttS IsNot Nothing Then
+                            '印刷ボタンを無効にする
+                            tDefaultFonttS.Items(ma.ml.obc).Enabled = False
+                        End If
+
+                        Call Me.ma.keisan()
+                        If Checkベタ基礎基礎梁算定.Checked = True Then
+                            Call Call_Cad(1018)
+                            Call Me.ma.keisan()
+                            ' While bix is above 1, bip stays at 9 and the next call redraws the
+                            ' beam case.
+                            If bix > 1 Then
+                                e.HasMorePages = True 'リスト印刷時
+                                Exit Sub
+                            ElseIf Checkベタ基礎人通口算定.Checked = False Then
+
+                                bip = 100 '印刷番号を設定
+                                bix = 1
+                                bjc = 1
+                                biy = 0
+                                biz = 0
+                                bja = 0
+                                bjb = 0
+
+                                ma.mh.ベタ基礎印刷NO = 1
+                                ma.mh.ベタ基礎印刷MMkai = 1
+                                e.HasMorePages = False '１つ印刷時
+
+
+                            Else
+                                bix = 1
+                                bip = bip + 1
+                                ma.mh.ベタ基礎印刷MMkai = bix
+                                ma.mh.ベタ基礎印刷NO = ma.mh.ベタ基礎印刷NO + 1
+                                e.HasMorePages = True 'リスト印刷時
+                            End If
+                            Exit Sub
+                        Else
+                            bix = 1
+                            bip = bip + 1
+                            ma.mh.ベタ基礎印刷MMkai = bix
+                            ma.mh.ベタ基礎印刷NO = ma.mh.ベタ基礎印刷NO + 1
+                        End If
+                    Case 10
+                        If Checkベタ基礎人通口算定.Checked = True Then
+                            lz.md.Forms.maincad.プリンタベタ基礎人通口出力(e.Graphics)
+                            ' The access-opening page is the last section of this sequence, so the
+                            ' report ends as soon as bix is 1.
+                            If bix = 1 Then
+                                bip = 100 '印刷番号を設定
+                                bix = 1
+                                bjc = 1
+                                biy = 0
+                                biz = 0
+                                bja = 0
+                                bjb = 0
+
+                                ma.mh.ベタ基礎印刷NO = 1
+                                ma.mh.ベタ基礎印刷MMkai = 1
+                                e.HasMorePages = False '１つ印刷時
+                                Exit Sub
+                            Else
+                                e.HasMorePages = True 'リスト印刷時
+                                Exit Sub
+                            End If
+                        Else
+                            bip = 100 '印刷番号を設定
+                            bix = 1
+                            bjc = 1
+                            biy = 0
+                            biz = 0
+                            bja = 0
+                            bjb = 0
+
+                            ma.mh.ベタ基礎印刷NO = 1
+                            ma.mh.ベタ基礎印刷MMkai = 1
+                            e.HasMorePages = False '１つ印刷時
+                            Exit Sub
+                        End If
+                End Select
+            Else
+                ' The short sequence for Kaidate 1 uses the same case numbers and routines as the
+                ' short sequence for Kaidate 0.
+                Select Case bip
+
+                    Case 0
+                        If tDefaultFonttS IsNot Nothing Then
+                            '印刷ボタンを無効にする
+                            tDefaultFonttS.Items(ma.ml.obc).Enabled = False
+                        End If
+
+                        '40 ベタ基礎地盤表紙出力
+                        If Me.Checkベタ基礎表紙.Checked = True Then
+                            lz.md.Forms.maincad.表紙作成(e.Graphics)
+                            If Me.Checkベタ基礎面積長さ.Checked = False And _
+                                Checkベタ基礎建物重量.Checked = False And _
+                                Checkベタ基礎層せん断力.Checked = False And _
+                                Checkベタ基礎水平荷重算定.Checked = False And _
+                                Checkベタ基礎接地圧算定.Checked = False And _
+                                Checkベタ基礎基礎スラブ算定.Checked = False And _
+                                Checkベタ基礎基礎梁算定.Checked = False And _
+                                Checkベタ基礎人通口算定.Checked = False Then
+
+                                bip = 100 '印刷番号を設定
+                                bix = 1
+                                bjc = 1
+                                biy = 0
+                                biz = 0
+                                bja = 0
+                                bjb = 0
+
+                                ma.mh.ベタ基礎印刷NO = 1
+                                ma.mh.ベタ基礎印刷MMkai = 1
+
+
+                                '印刷ダイアログのみ表示
+                                Me.PrintPreviewDialog1.Document = Me.PrintDocument2
+
+                                e.HasMorePages = False '１つ印刷時
+                                Exit Sub
+                            Else
+                                ' bip goes straight to 2, so the empty Case 1 is not reached from
+                                ' the cover.
+                                bip = 2
+                                ma.mh.ベタ基礎印刷NO = 2
+                                ma.mh.ベタ基礎印刷MMkai = 1
+                                e.HasMorePages = True 'リスト印刷時
+                                Exit Sub
+                            End If
+                        Else
+                            bip = 2
+                            ma.mh.ベタ基礎印刷NO = 2
+                            ma.mh.ベタ基礎印刷MMkai = 1
+                        End If
+
+                    ' This case has no code. A call with bip 1 draws nothing and leaves the
+                    ' counters as they are.
+                    Case 1
+                    Case 2
+                        If tDefaultFonttS IsNot Nothing Then
+                            '印刷ボタンを無効にする
+                            tDefaultFonttS.Items(ma.ml.obc).Enabled = False
+                        End If
+
+                        If Me.Checkベタ基礎面積長さ.Checked = True Then
+                            lz.md.Forms.maincad.ヘッダー01作図(e.Graphics)
+                            lz.md.Forms.maincad.平面図凡例作図(e.Graphics)
+                            lz.md.Forms.maincad.グリッド作図(e.Graphics)
+                            lz.md.Forms.maincad.一般床作図(e.Graphics)
+
+                            If Me.Checkベタ基礎建物重量.Checked = False And _
+     Me.Checkベタ基礎層せん断力.Checked = False And Me.Checkベタ基礎水平荷重算定.Checked = False And _
+     Me.Checkベタ基礎接地圧算定.Checked = False And Me.Checkベタ基礎基礎スラブ算定.Checked = False And _
+     Me.Checkベタ基礎基礎梁算定.Checked = False And _
+                        Me.Checkベタ基礎人通口算定.Checked = False Then
+
+                                bip = 100 '印刷番号を設定
+                                bix = 1
+                                bjc = 1
+                                biy = 0
+                                biz = 0
+                                bja = 0
+                                bjb = 0
+
+                                ma.mh.ベタ基礎印刷NO = 1
+                                ma.mh.ベタ基礎印刷MMkai = 1
+
+
+                                '印刷ダイアログのみ表示
+                                Me.PrintPreviewDialog1.Document = Me.PrintDocument2
+
+                                e.HasMorePages = False '１つ印刷時
+                                Exit Sub
+                            Else
+                                bip = 3
+                                ma.mh.ベタ基礎印刷NO = 3
+                                ma.mh.ベタ基礎印刷MMkai = 1
+                                e.HasMorePages = True 'リスト印刷時
+                                Exit Sub
+                            End If
+                        Else
+                            bip = 3
+                            ma.mh.ベタ基礎印刷NO = 3
+                            ma.mh.ベタ基礎印刷MMkai = 1
+                        End If
+                    Case 3
+                        If tDefaultFonttS IsNot Nothing Then
+                            '印刷ボタンを無効にする
+                            tDefaultFonttS.Items(ma.ml.obc).Enabled = False
+                        End If
+
+                        Call Me.ma.keisan()
+                        If Checkベタ基礎建物重量.Checked = True Then
+                            lz.md.Forms.maincad.プリンタ簡易ベタ基礎地耐力出力(e.Graphics)
+                            If Checkベタ基礎層せん断力.Checked = False And _
+         Checkベタ基礎水平荷重算定.Checked = False And _
+         Checkベタ基礎接地圧算定.Checked = False And _
+         Checkベタ基礎基礎スラブ算定.Checked = False And _
+         Checkベタ基礎基礎梁算定.Checked = False And _
+         Checkベタ基礎人通口算定.Checked = False Then
+
+                                bip = 100 '印刷番号を設定
+                                bix = 1
+                                bjc = 1
+                                biy = 0
+                                biz = 0
+                                bja = 0
+                                bjb = 0
+
+                                ma.mh.ベタ基礎印刷NO = 1
+                                ma.mh.ベタ基礎印刷MMkai = 1
+
+
+                                '印刷ダイアログのみ表示
+                                Me.PrintPreviewDialog1.Document = Me.PrintDocument2
+
+                                e.HasMorePages = False '１つ印刷時
+                                Exit Sub
+                            Else
+                                bip = 4
+                                ma.mh.ベタ基礎印刷NO = 4
+                                ma.mh.ベタ基礎印刷MMkai = 1
+                                e.HasMorePages = True 'リスト印刷時
+                                Exit Sub
+                            End If
+
+                        Else
+                            bip = 4
+                            ma.mh.ベタ基礎印刷NO = 4
+                            ma.mh.ベタ基礎印刷MMkai = 1
+                        End If
+                    Case 4
+                        If tDefaultFonttS IsNot Nothing Then
+                            '印刷ボタンを無効にする
+                            tDefaultFonttS.Items(ma.ml.obc).Enabled = False
+                        End If
+
+                        Call Me.ma.keisan()
+                        If Checkベタ基礎層せん断力.Checked = True Then
+                            lz.md.Forms.maincad.プリンタ計算量入力()
+                            Call Me.ma.keisan()
+                            If _
+                                         Checkベタ基礎水平荷重算定.Checked = False And _
+                            Checkベタ基礎接地圧算定.Checked = False And _
+                            Checkベタ基礎基礎スラブ算定.Checked = False And _
+                            Checkベタ基礎基礎梁算定.Checked = False And _
+                            Checkベタ基礎人通口算定.Checked = False Then
+
+                                bip = 100 '印刷番号を設定
+                                bix = 1
+                                bjc = 1
+                                biy = 0
+                                biz = 0
+                                bja = 0
+                                bjb = 0
+
+                                ma.mh.ベタ基礎印刷NO = 1
+                                ma.mh.ベタ基礎印刷MMkai = 1
+
+
+                                '印刷ダイアログのみ表示
+                                Me.PrintPreviewDialog1.Document = Me.PrintDocument2
+
+                                e.HasMorePages = False '１つ印刷時
+                                Exit Sub
+                            Else
+                                bip = 5
+                                ma.mh.ベタ基礎印刷NO = 5
+                                ma.mh.ベタ基礎印刷MMkai = 1
+                                e.HasMorePages = True 'リスト印刷時
+                                Exit Sub
+                            End If
+                        Else
+                            bip = 5
+                            ma.mh.ベタ基礎印刷NO = 5
+                            ma.mh.ベタ基礎印刷MMkai = 1
+                        End If
+
+                    Case 5
+                        If tDefaultFonttS IsNot Nothing Then
+                            '印刷ボタンを無効にする
+                            tDefaultFonttS.Items(ma.ml.obc).Enabled = False
+                        End If
+
+                        Call Me.ma.keisan()
+                        If Checkベタ基礎水平荷重算定.Checked = True Then
+                            Me.Call_Cad(1015)
+                            Call Me.ma.keisan()
+                            If Checkベタ基礎接地圧算定.Checked = False And _
+                            Checkベタ基礎基礎スラブ算定.Checked = False And _
+                            Checkベタ基礎基礎梁算定.Checked = False And _
+                            Checkベタ基礎人通口算定.Checked = False Then
+
+                                bip = 100 '印刷番号を設定
+                                bix = 1
+                                bjc = 1
+                                biy = 0
+                                biz = 0
+                                bja = 0
+                                bjb = 0
+
+                                ma.mh.ベタ基礎印刷NO = 1
+                                ma.mh.ベタ基礎印刷MMkai = 1
+
+
+                                '印刷ダイアログのみ表示
+                                Me.PrintPreviewDialog1.Document = Me.PrintDocument2
+
+                                e.HasMorePages = False '１つ印刷時
+                                Exit Sub
+                            Else
+                                bip = 6
+                                ma.mh.ベタ基礎印刷NO = 6
+                                ma.mh.ベタ基礎印刷MMkai = 1
+                                e.HasMorePages = True 'リスト印刷時
+                                Exit Sub
+                            End If
+                        Else
+                            bip = 6
+                            ma.mh.ベタ基礎印刷NO = 6
+                            ma.mh.ベタ基礎印刷MMkai = 1
+                        End If
+
+                    Case 6
+                        If tDefaultFonttS IsNot Nothing Then
+                            '印刷ボタンを無効にする
+                            tDefaultFonttS.Items(ma.ml.obc).Enabled = False
+                        End If
+
+                        Call Me.ma.keisan()
+                        If Checkベタ基礎接地圧算定.Checked = True Then
+                            Call Call_Cad(1016)
+                            Call Me.ma.keisan()
+                            If Checkベタ基礎基礎スラブ算定.Checked = False And _
+                            Checkベタ基礎基礎梁算定.Checked = False And _
+                            Checkベタ基礎人通口算定.Checked = False Then
+
+                                bip = 100 '印刷番号を設定
+                                bix = 1
+                                bjc = 1
+                                biy = 0
+                                biz = 0
+                                bja = 0
+                                bjb = 0
+
+                                ma.mh.ベタ基礎印刷NO = 1
+                                ma.mh.ベタ基礎印刷MMkai = 1
+
+
+                                '印刷ダイアログのみ表示
+                                Me.PrintPreviewDialog1.Document = Me.PrintDocument2
+
+                                e.HasMorePages = False '１つ印刷時
+                                Exit Sub
+                            Else
+                                bip = 7
+                                ma.mh.ベタ基礎印刷NO = 7
+                                ma.mh.ベタ基礎印刷MMkai = 1
+                                e.HasMorePages = True 'リスト印刷時
+                                Exit Sub
+                            End If
+                        Else
+
+                            bip = 7
+                            ma.mh.ベタ基礎印刷NO = 7
+                            ma.mh.ベタ基礎印刷MMkai = 1
+                        End If
+                    Case 7
+                        If tDefaultFonttS IsNot Nothing Then
+                            '印刷ボタンを無効にする
+                            tDefaultFonttS.Items(ma.ml.obc).Enabled = False
+                        End If
+
+                        Call Me.ma.keisan()
+                        If Checkベタ基礎基礎スラブ算定.Checked = True Then
+                            Call Call_Cad(1017)
+                            Call Me.ma.keisan()
+                            If bix > 1 Then
+                                e.HasMorePages = True 'リスト印刷時
+                                Exit Sub
+                            End If
+
+                            If Checkベタ基礎基礎梁算定.Checked = False And _
+                            Checkベタ基礎人通口算定.Checked = False Then
+
+                                bip = 100 '印刷番号を設定
+                                bix = 1
+                                bjc = 1
+                                biy = 0
+                                biz = 0
+                                bja = 0
+                                bjb = 0
+
+                                ma.mh.ベタ基礎印刷NO = 1
+                                ma.mh.ベタ基礎印刷MMkai = 1
+
+                                '印刷ダイアログのみ表示
+                                Me.PrintPreviewDialog1.Document = Me.PrintDocument2
+
+                                e.HasMorePages = False '１つ印刷時
+                            Else
+                                bip = 8
+                                ma.mh.ベタ基礎印刷NO = 8
+                                ma.mh.ベタ基礎印刷MMkai = 1
+                                e.HasMorePages = True 'リスト印刷時
+                            End If
+                            Exit Sub
+                        Else
+                            bip = 8
+                            ma.mh.ベタ基礎印刷NO = 8
+                            ma.mh.ベタ基礎印刷MMkai = 1
+                        End If
+                    Case 8
+                        If tDefaultFonttS IsNot Nothing Then
+                            '印刷ボタンを無効にする
+                            tDefaultFonttS.Items(ma.ml.obc).Enabled = False
+                        End If
+
+                        Call Me.ma.keisan()
+                        If Checkベタ基礎基礎梁算定.Checked = True Then
+                            Call Call_Cad(1018)
+                            Call Me.ma.keisan()
+                            If bix > 1 Then
+                                e.HasMorePages = True 'リスト印刷時
+                                Exit Sub
+                            End If
+
+                            If Checkベタ基礎人通口算定.Checked = False Then
+                                bip = 100 '印刷番号を設定
+                                bix = 1
+                                bjc = 1
+                                biy = 0
+                                biz = 0
+                                bja = 0
+                                bjb = 0
+
+                                ma.mh.ベタ基礎印刷NO = 1
+                                ma.mh.ベタ基礎印刷MMkai = 1
+
+                                e.HasMorePages = False '１つ印刷時
+
+                            Else
+                                bip = 9
+                                ma.mh.ベタ基礎印刷NO = 9
+                                ma.mh.ベタ基礎印刷MMkai = 1
+                                e.HasMorePages = True 'リスト印刷時
+                            End If
+                            Exit Sub
+                        Else
+                            bip = 9
+                            ma.mh.ベタ基礎印刷NO = 9
+                            ma.mh.ベタ基礎印刷MMkai = 1
+                            ' Here the skip path sets HasMorePages to True. The matching skip path
+                            ' in the Kaidate 0 short sequence leaves it unset.
+                            e.HasMorePages = True 'リスト印刷時
+                        End If
+                    Case 9
+                        If Checkベタ基礎人通口算定.Checked = True Then
+                            lz.md.Forms.maincad.プリンタベタ基礎人通口出力(e.Graphics)
+                            If bix = 1 Then
+                                bip = 100 '印刷番号を設定
+                                bix = 1
+                                bjc = 1
+                                biy = 0
+                                biz = 0
+                                bja = 0
+                                bjb = 0
+
+                                ma.mh.ベタ基礎印刷NO = 1
+                                ma.mh.ベタ基礎印刷MMkai = 1
+                                e.HasMorePages = False '１つ印刷時
+                                Exit Sub
+                            Else
+                                ' With bix above 1, bip stays at 9. This call then leaves through
+                                ' the Exit Sub below the Select.
+                                e.HasMorePages = True 'リスト印刷時
+                            End If
+                        Else
+                            bip = 100 '印刷番号を設定
+                            bix = 1
+                            bjc = 1
+                            biy = 0
+                            biz = 0
+                            bja = 0
+                            bjb = 0
+
+                            ma.mh.ベタ基礎印刷NO = 1
+                            ma.mh.ベタ基礎印刷MMkai = 1
+                            e.HasMorePages = False '１つ印刷時
+                        End If
+                End Select
+
+            End If
+        End If
+
+        ' Reached after a case that only moved bip without drawing, or after a Select that matched
+        ' no Case. This keeps the error message from showing.
+        Exit Sub
+
+Label1:
+
+        ' The message text and caption come from ma.ml. No counter is reset here, so bip and bix
+        ' keep the values they had when the error happened.
+        MessageBox.Show(ma.ml.ΜΑ, ma.ml.prh, MessageBoxButtons.OK, MessageBoxIcon.Error)
+
+    End Sub
+
+#End Region
+
+
+End Class

@@ -1,0 +1,331 @@
+Partial Public Class betakiso
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Shared by all four roughness buttons. If none is checked, all four stay in the control
+    ''' colour.
+    ''' </summary>
+    Private Sub Radio風圧粗度1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio風圧粗度4.CheckedChanged, Radio風圧粗度3.CheckedChanged, Radio風圧粗度2.CheckedChanged, Radio風圧粗度1.CheckedChanged
+
+        ' All buttons are reset to the control colour first, so only the checked one keeps the
+        ' highlight (192, 255, 255).
+        Radio風圧粗度1.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
+        Radio風圧粗度2.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
+        Radio風圧粗度3.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
+        Radio風圧粗度4.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
+
+        If Radio風圧粗度1.Checked = True Then
+            Radio風圧粗度1.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+        ElseIf Radio風圧粗度2.Checked = True Then
+            Radio風圧粗度2.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+        ElseIf Radio風圧粗度3.Checked = True Then
+            Radio風圧粗度3.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+        ElseIf Radio風圧粗度4.Checked = True Then
+            Radio風圧粗度4.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' Highlights the chosen storey count and shows the second-floor inputs only for Radio水平階数2. If
+    ''' neither button is checked, visibility is left unchanged.
+    ''' </summary>
+    Private Sub Radio水平階数1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio水平階数1.CheckedChanged, Radio水平階数2.CheckedChanged
+
+        Radio水平階数1.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
+        Radio水平階数2.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
+
+        ' Both branches must toggle the same set of second-floor controls. A control added to only
+        ' one list keeps its state after switching.
+        If Radio水平階数1.Checked = True Then
+            Radio水平階数1.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+            Label20.Visible = False
+            Label26.Visible = False
+            LineShape31.Visible = False
+            LineShape34.Visible = False
+            Label36.Visible = False
+            Text水平建物h3.Visible = False
+            Label358.Visible = False
+            Label359.Visible = False
+            Label360.Visible = False
+            Text水平スラブL21.Visible = False
+            Text水平スラブL22.Visible = False
+            Label128.Visible = False
+            Label125.Visible = False
+            Label風圧2F位置高1.Visible = False
+            Label風圧2F位置高2.Visible = False
+            Label風圧2Fkz.Visible = False
+            Label風圧2FCpeU.Visible = False
+            Label風圧2FCpeD.Visible = False
+            Label風圧2FCf.Visible = False
+            Label風圧2F風圧力.Visible = False
+            Text風圧2F張見付縦.Visible = False
+            Text風圧2F張見付巾.Visible = False
+            Text風圧2F張見付面積.Visible = False
+            Label風圧2F張Pw.Visible = False
+            Label風圧2F張M.Visible = False
+            Text風圧2F桁見付縦.Visible = False
+            Text風圧2F桁見付巾.Visible = False
+            Text風圧2F桁見付面積.Visible = False
+            Label風圧2F桁Pw.Visible = False
+            Label風圧2F桁M.Visible = False
+            Label47.Visible = False
+            Label地震2F位置高.Visible = False
+            Text地震2FQe.Visible = False
+            Label地震2FM.Visible = False
+        ElseIf Radio水平階数2.Checked = True Then
+            Radio水平階数2.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+            Label20.Visible = True
+            Label26.Visible = True
+            LineShape31.Visible = True
+            LineShape34.Visible = True
+            Label36.Visible = True
+            Text水平建物h3.Visible = True
+            Label358.Visible = True
+            Label359.Visible = True
+            Label360.Visible = True
+            Text水平スラブL21.Visible = True
+            Text水平スラブL22.Visible = True
+            Label128.Visible = True
+            Label125.Visible = True
+            Label風圧2F位置高1.Visible = True
+            Label風圧2F位置高2.Visible = True
+            Label風圧2Fkz.Visible = True
+            Label風圧2FCpeU.Visible = True
+            Label風圧2FCpeD.Visible = True
+            Label風圧2FCf.Visible = True
+            Label風圧2F風圧力.Visible = True
+            Text風圧2F張見付縦.Visible = True
+            Text風圧2F張見付巾.Visible = True
+            Text風圧2F張見付面積.Visible = True
+            Label風圧2F張Pw.Visible = True
+            Label風圧2F張M.Visible = True
+            Text風圧2F桁見付縦.Visible = True
+            Text風圧2F桁見付巾.Visible = True
+            Text風圧2F桁見付面積.Visible = True
+            Label風圧2F桁Pw.Visible = True
+            Label風圧2F桁M.Visible = True
+            Label47.Visible = True
+            Label地震2F位置高.Visible = True
+            Text地震2FQe.Visible = True
+            Label地震2FM.Visible = True
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' Offers to save the case being left, then loads the selected case into the dialog. On
+    ''' alternate calls it checks the case against the main form and clears values that disagree.
+    ''' </summary>
+    Private Sub Radio接地圧1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+        Radio接地圧1.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
+        Radio接地圧2.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
+        Radio接地圧3.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
+        Radio接地圧4.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
+        Radio接地圧5.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
+        Radio接地圧6.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
+
+        ' When bim is set, this one call skips the save prompt and clears the flag.
+        If bim = True Then
+            bim = False
+        Else
+            ' The first call only sets bhs, so no save prompt appears before any case has been
+            ' shown.
+            If bhs = 0 Then
+                bhs = 1
+            ElseIf bil = False And bin = 1 Then
+                ' This runs before bjf and the labels are reloaded below, so it compares the case
+                ' being left (its stored columns 12, 13, 16 and 17) with the σ labels still on
+                ' screen. Val makes "1.50" equal "1.5" and a blank equal "0", so only a numeric
+                ' change prompts a save.
+                If (Val(CommonData.Beta接地圧(bjf, 12)) <> Val(Label接地圧長期σ1.Text)) Or (Val(CommonData.Beta接地圧(bjf, 13)) <> Val(Label接地圧短期σ1.Text)) Or (Val(CommonData.Beta接地圧(bjf, 16)) <> Val(Label接地圧長期σ2.Text)) Or (Val(CommonData.Beta接地圧(bjf, 17)) <> Val(Label接地圧短期σ2.Text)) Then
+                    If MessageBox.Show(MessageText.ConfirmSaveMessage(), MessageText.ConfirmCaption(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.Yes Then
+                        SaveGroundPressure()
+                    End If
+                End If
+            End If
+
+        End If
+
+        ' bie stays True while the fields are being reloaded and is reset at the end. The GoTo
+        ' jumps below all land before that reset.
+        bie = True
+
+        ' If no radio button is checked, bjf keeps its previous value and that case is reloaded.
+        If Radio接地圧1.Checked = True Then
+            Radio接地圧1.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+            bjf = 0
+        ElseIf Radio接地圧2.Checked = True Then
+            Radio接地圧2.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+            bjf = 1
+        ElseIf Radio接地圧3.Checked = True Then
+            Radio接地圧3.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+            bjf = 2
+        ElseIf Radio接地圧4.Checked = True Then
+            Radio接地圧4.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+            bjf = 3
+        ElseIf Radio接地圧5.Checked = True Then
+            Radio接地圧5.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+            bjf = 4
+        ElseIf Radio接地圧6.Checked = True Then
+            Radio接地圧6.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+            bjf = 5
+        End If
+
+        ' Each column 0 to 19 of the selected row fills one field below.
+        Text接地圧スラブ符号.Text = CommonData.Beta接地圧(bjf, 0)
+        ' A stored value of 0 or blank falls back to KankyoSettei(134).
+        If Val(CommonData.Beta接地圧(bjf, 1)) = 0 Then
+            Text許容支持力度.Text = CommonData.KankyoSettei(134)
+        Else
+            Text許容支持力度.Text = CommonData.Beta接地圧(bjf, 1)
+        End If
+        If CommonData.Beta接地圧(bjf, 2) = MessageText.CheckedValue() Then
+            ' Setting the opposite value first makes CheckedChanged fire even when the box already
+            ' holds the target state, so its handler always runs for the loaded case.
+            Check短期接地圧検討.Checked = False
+            Check短期接地圧検討.Checked = True
+        Else
+            Check短期接地圧検討.Checked = True
+            Check短期接地圧検討.Checked = False
+        End If
+        ' Zero or blank weights are shown as an empty box rather than a formatted zero.
+        If Val(CommonData.Beta接地圧(bjf, 3)) = 0 Then
+            Text接地圧上屋重量1.Text = ""
+        Else
+            Text接地圧上屋重量1.Text = Format(Val(CommonData.Beta接地圧(bjf, 3)), MessageText.WeightFormat())
+        End If
+        If Val(CommonData.Beta接地圧(bjf, 4)) = 0 Then
+            Text接地圧上屋重量2.Text = ""
+        Else
+            Text接地圧上屋重量2.Text = Format(Val(CommonData.Beta接地圧(bjf, 4)), MessageText.WeightFormat())
+        End If
+        Label接地圧基礎重量.Text = CommonData.Beta接地圧(bjf, 5)
+        Text接地圧スラブ厚.Text = CommonData.Beta接地圧(bjf, 6)
+        Label接地圧重量合計1.Text = CommonData.Beta接地圧(bjf, 7)
+        Label接地圧重量合計2.Text = CommonData.Beta接地圧(bjf, 8)
+        Label接地圧Whe.Text = CommonData.Beta接地圧(bjf, 9)
+        Label接地圧Whw.Text = CommonData.Beta接地圧(bjf, 10)
+        Label接地圧Wh.Text = CommonData.Beta接地圧(bjf, 11)
+        Label接地圧長期σ1.Text = CommonData.Beta接地圧(bjf, 12)
+        Label接地圧短期σ1.Text = CommonData.Beta接地圧(bjf, 13)
+        Label長期接地圧検討1.Text = CommonData.Beta接地圧(bjf, 14)
+        Label短期接地圧検討1.Text = CommonData.Beta接地圧(bjf, 15)
+        Label接地圧長期σ2.Text = CommonData.Beta接地圧(bjf, 16)
+        Label接地圧短期σ2.Text = CommonData.Beta接地圧(bjf, 17)
+        Label長期接地圧検討2.Text = CommonData.Beta接地圧(bjf, 18)
+        Label短期接地圧検討2.Text = CommonData.Beta接地圧(bjf, 19)
+        ' The second σ pair is blanked when Kaidate is 0. It is also blanked when Kaidate is 1 and
+        ' both floor-area fields of the active main-form set are equal. KeisanHoho = 11 together
+        ' with 建物重量選択Chk selects the 地耐力 set, otherwise the 簡地耐力 set, as in the checks below.
+        If CommonData.Kaidate = 0 Then
+            Label接地圧長期σ2.Text = "" : Label接地圧短期σ2.Text = ""
+        ElseIf CommonData.Kaidate = 1 Then
+
+            If CommonData.KeisanHoho = 11 And CommonData.建物重量選択Chk = True Then
+                If maincad.Text地耐力床面1.Text = maincad.Text地耐力床面2.Text Then
+                    Label接地圧長期σ2.Text = "" : Label接地圧短期σ2.Text = ""
+                End If
+            Else
+                If maincad.Text簡地耐力床面1.Text = maincad.Text簡地耐力床面2.Text Then
+                    Label接地圧長期σ2.Text = "" : Label接地圧短期σ2.Text = ""
+                End If
+            End If
+
+        End If
+
+        ' While bil is False, bin alternates between 0 and 1 on each call. The mismatch checks
+        ' below run on every other call, and the save prompt above runs only when bin is 1.
+        If bil = False Then
+            If bin = 0 Then
+                bin = 1
+                If CommonData.KeisanHoho = 11 And CommonData.建物重量選択Chk = True Then
+                    If CommonData.Kaidate = 0 Then
+                        ' A weight is compared only when both it and the main-form value are above
+                        ' zero. A blank field reads as 0 through Val and is skipped.
+                        If Val(Text接地圧上屋重量1.Text) > 0 And Val(maincad.Text地耐力上屋平家.Text) > 0 Then
+                            If Val(Text接地圧上屋重量1.Text) <> Val(maincad.Text地耐力上屋平家.Text) Then
+                                MessageBox.Show(MessageText.UpperWeightMismatchMessage(), MessageText.WarningCaption(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                                ' This jumps on the first mismatch, so at most one weight warning
+                                ' is shown per call.
+                                GoTo label_14
+                            End If
+                        End If
+                    ElseIf CommonData.Kaidate = 1 Then
+                        If Val(Text接地圧上屋重量1.Text) > 0 And Val(maincad.Text地耐力上屋その他.Text) > 0 Then
+                            If Val(Text接地圧上屋重量1.Text) <> Val(maincad.Text地耐力上屋その他.Text) Then
+                                MessageBox.Show(MessageText.UpperWeightMismatchMessage(), MessageText.WarningCaption(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                                GoTo label_14
+                            End If
+                        End If
+                        If Val(Text接地圧上屋重量2.Text) > 0 And Val(maincad.Text地耐力上屋平家.Text) > 0 Then
+                            If Val(Text接地圧上屋重量2.Text) <> Val(maincad.Text地耐力上屋平家.Text) Then
+                                MessageBox.Show(MessageText.UpperWeightMismatchMessage(), MessageText.WarningCaption(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                                GoTo label_14
+                            End If
+                        End If
+                    End If
+                Else
+                    If CommonData.Kaidate = 0 Then
+                        If Val(Text接地圧上屋重量1.Text) > 0 And Val(maincad.Text簡地耐力上屋平家.Text) > 0 Then
+                            If Val(Text接地圧上屋重量1.Text) <> Val(maincad.Text簡地耐力上屋平家.Text) Then
+                                MessageBox.Show(MessageText.SimpleUpperWeightMismatchMessage(), MessageText.WarningCaption(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                                GoTo label_14
+                            End If
+                        End If
+                    ElseIf CommonData.Kaidate = 1 Then
+                        If Val(Text接地圧上屋重量1.Text) > 0 And Val(maincad.Text簡地耐力上屋その他.Text) > 0 Then
+                            If Val(Text接地圧上屋重量1.Text) <> Val(maincad.Text簡地耐力上屋その他.Text) Then
+                                MessageBox.Show(MessageText.SimpleUpperWeightMismatchMessage(), MessageText.WarningCaption(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                                GoTo label_14
+                            End If
+                        End If
+                        If Val(Text接地圧上屋重量2.Text) > 0 And Val(maincad.Text簡地耐力上屋平家.Text) > 0 Then
+                            If Val(Text接地圧上屋重量2.Text) <> Val(maincad.Text簡地耐力上屋平家.Text) Then
+                                MessageBox.Show(MessageText.SimpleUpperWeightMismatchMessage(), MessageText.WarningCaption(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                                GoTo label_14
+                            End If
+                        End If
+
+                    End If
+                End If
+                GoTo label_15
+' Clears the displayed weights and the stored columns 3, 4, 5, 7 and 8 of this case. The slab
+' thickness in column 6 is kept.
+label_14:
+                Text接地圧上屋重量1.Text = ""
+                Text接地圧上屋重量2.Text = ""
+                Label接地圧基礎重量.Text = ""
+                Label接地圧重量合計1.Text = ""
+                Label接地圧重量合計2.Text = ""
+                CommonData.Beta接地圧(bjf, 3) = ""
+                CommonData.Beta接地圧(bjf, 4) = ""
+                CommonData.Beta接地圧(bjf, 5) = ""
+                CommonData.Beta接地圧(bjf, 7) = ""
+                CommonData.Beta接地圧(bjf, 8) = ""
+label_15:
+                ' This runs whether or not the weights were just cleared. Both loads must be above
+                ' zero, so a blank or zero on either side never warns. On a mismatch, columns 9 to
+                ' 11 are cleared.
+                If (CommonData.Beta接地圧(bjf, 2) = MessageText.CheckedValue()) And (Val(CommonData.Beta水平荷重(63)) > 0) And (Val(CommonData.Beta接地圧(bjf, 11)) > 0) Then
+                    If Val(CommonData.Beta水平荷重(63)) <> Val(CommonData.Beta接地圧(bjf, 11)) Then
+                        MessageBox.Show(MessageText.HorizontalLoadMismatchMessage(), MessageText.WarningCaption(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                        Label接地圧Whe.Text = ""
+                        Label接地圧Whw.Text = ""
+                        Label接地圧Wh.Text = ""
+                        CommonData.Beta接地圧(bjf, 9) = ""
+                        CommonData.Beta接地圧(bjf, 10) = ""
+                        CommonData.Beta接地圧(bjf, 11) = ""
+                    End If
+                End If
+            Else
+                bin = 0
+            End If
+        End If
+
+        bie = False
+
+    End Sub
+
+End Class

@@ -1,0 +1,299 @@
+Partial Public Class insatu
+    Inherits System.Windows.Forms.Form
+
+    Private bph As Integer
+    Private bpk As Integer
+    Private bpl As Integer
+    Private bqg As Integer
+    Private bre As Boolean
+    Private bul As Boolean
+
+    Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument2.PrintPage
+        Dim printPrevCtl As ToolStrip
+        ' The print button is disabled again on every page so it stays off while the preview
+        ' renders.
+        printPrevCtl = TryCast(PrintPreviewDialog1.Controls(pNewName(0)), ToolStrip)
+        If Not (printPrevCtl Is Nothing) Then
+            printPrevCtl.Items(pNewName(1)).Enabled = False
+        End If
+        WZPGPG()
+        On Error GoTo ERR0
+        ' With Kaidate = 0 only one page is drawn before the preview moves on to PrintDocument4.
+        If Kaidate = 0 Then
+            Call pICON(e.Graphics)
+            Call WZPGPGP()
+            Call pKAKU4(e.Graphics)
+            Call pKAKU3(e.Graphics)
+            ' Parking the page counters at 100 keeps them clear of the values the handlers test (1
+            ' to 4, 31, 32) until the next document sets them again.
+            bph = 100 '新ページに対応するため擬似ページphの数値変更をする。(前処理)
+            bpj = 100 '新ページに対応するため擬似ページpjの数値変更をする。(前処理)
+            bpk = 100 '新ページに対応するため擬似ページpkの数値変更をする。(前処理)
+            bpl = 100 '新ページに対応するため擬似ページplの数値変更をする。(前処理)
+            bpn = 100 '新ページに対応するため擬似ページpnの数値変更をする。(前処理)
+            brj = 100 '新ページに対応するため擬似ページprjの数値変更をする。(前処理)
+            YukaKukakuHoko = 100
+            btg = 1
+            ' Changing Document hands the preview over to PrintDocument4, and HasMorePages = False
+            ' ends this document.
+            PrintPreviewDialog1.Document = PrintDocument4
+            e.HasMorePages = False
+            bqg = 0
+        Else
+            WZPGPG()
+            ' bpl = 1 draws the pKAKU1 page and moves bpl to 2, so the next page takes the Else
+            ' branch and ends the set.
+            If bpl = 1 Then
+                Call pICON(e.Graphics)
+                Call WZPGP()
+                Call pKAKU1(e.Graphics)
+                Call pKAKU3(e.Graphics)
+                bpl = bpl + 1
+                e.HasMorePages = True
+            Else
+                Call pICON(e.Graphics)
+                Call WZPGPP()
+                Call pKAKU4(e.Graphics)
+                Call pKAKU3(e.Graphics)
+                bph = 100 '新ページに対応するため擬似ページphの数値変更をする。(前処理)
+                bpj = 100 '新ページに対応するため擬似ページpjの数値変更をする。(前処理)
+                bpk = 100 '新ページに対応するため擬似ページpkの数値変更をする。(前処理)
+                bpl = 100 '新ページに対応するため擬似ページplの数値変更をする。(前処理)
+                bpn = 100 '新ページに対応するため擬似ページpnの数値変更をする。(前処理)
+                brj = 100 '新ページに対応するため擬似ページprjの数値変更をする。(前処理)
+                YukaKukakuHoko = 100
+                btg = 1
+                PrintPreviewDialog1.Document = PrintDocument4
+                e.HasMorePages = False
+                bqg = 0
+            End If
+        End If
+
+        ' The exit key is checked only after the page is drawn. It closes the form and ends the
+        ' application.
+        If p対話.終了ｷｰVal Then
+            Me.Close()
+            AP終了Chk = True
+            Application.Exit()
+        End If
+        Return
+ERR0:
+        MessageBox.Show(sErrmsg, TDB, MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
+    End Sub
+
+    Private Sub PrintDocument2_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles Me.FormClosing, PrintDocument3.PrintPage
+        Dim printPrevCtl As ToolStrip
+        printPrevCtl = TryCast(PrintPreviewDialog1.Controls(pNewName(0)), ToolStrip)
+        If Not (printPrevCtl Is Nothing) Then
+            printPrevCtl.Items(pNewName(1)).Enabled = False
+        End If
+        ' When Check直下率 is ticked, only the 壁率計算書図面 pages print and every other set is skipped.
+        If Check直下率.Checked Then
+            GoTo 壁率計算書図面
+        End If
+
+        On Error GoTo ERR1
+        ' The loop is left only through Case 32 or one of the GoTo jumps.
+        Do
+            Select Case bpj
+                Case 31
+                    If p対話.終了ｷｰVal Then
+                        Me.Close()
+                        AP終了Chk = True
+                        Application.Exit()
+                    End If
+                    bre = True
+                    If Check平面図.Checked Then
+                        ' bpl picks the set: 2 gives the plan drawing, 3 moves bpj on to 32, and
+                        ' any value other than 4 prints the NOZU pages.
+                        If bpl = 2 Then
+                            GoTo 平面図
+                        ElseIf bpl = 3 Then
+                            bpj = bpj + 1
+                        ElseIf bpl <> 4 Then
+                            GoTo NOZU
+                        End If
+                    Else
+                        bpj = bpj + 1
+                    End If
+                Case 32
+                    Exit Do '32まで
+            End Select
+
+
+        Loop
+
+        If p対話.終了ｷｰVal Then
+            Me.Close()
+            AP終了Chk = True
+            Application.Exit()
+        End If
+        ' The 金物図 set follows only when both CheckＮ値一覧 and Check平面図金物 are ticked.
+        If CheckＮ値一覧.Checked And Check平面図金物.Checked Then
+            GoTo 金物図
+        Else
+            bph = 100 '新ページに対応するため擬似ページphの数値変更をする。(前処理)
+            bpk = 1 : bpl = 100 : bpn = 100 '新ページに対応するため擬似ページplの数値変更をする。(前処理)
+            brj = 100 '新ページに対応するため擬似ページprjの数値変更をする。(前処理)
+            YukaKukakuHoko = 100
+            bpj = 100
+            btg = 1
+            bqg = 0 : PrintPreviewDialog1.Document = PrintDocument4 : e.HasMorePages = False
+        End If
+        Exit Sub
+NOZU:
+        If Not (printPrevCtl Is Nothing) Then
+            printPrevCtl.Items(pNewName(1)).Enabled = False
+        End If
+        Call pICON2(e.Graphics)
+        Call WZPGP()
+        Call pKAKU5(e.Graphics)
+        Call pKAKU2(e.Graphics)
+        Call pKAKU6(e.Graphics)
+        Call pKAKU7(e.Graphics)
+        Call pKAKU8(e.Graphics)
+        Call pKAKU9(e.Graphics)
+        Call pKAKU10(e.Graphics)
+        Call pKAKU50(e.Graphics)
+        Call pKAKU51(e.Graphics)
+        Call pKAKU11(e.Graphics)
+        Call pKAKU15(e.Graphics)
+        Call pKAKU12(e.Graphics)
+        Call pKAKU16(e.Graphics)
+        ' bpn counts floors. With Kaidate = 2, the page drawn at bpn = 3 ends the set, and bpn
+        ' goes back to 1 for the next set.
+        If bpn = Kaidate + 1 Then
+            bpn = 1
+            ' For KeisanHoho 11 or 12 with bul set, the plan drawing set comes next.
+            If (KeisanHoho = 11 Or KeisanHoho = 12) And bul = True Then
+                bpk = 1
+                bpl = 2
+                e.HasMorePages = True
+                Exit Sub
+            ElseIf CheckＮ値一覧.Checked = False Or (CheckＮ値一覧.Checked = True And Check平面図金物.Checked = False) Then
+                bph = 1 '新ページに対応するため擬似ページphの数値変更をする。(前処理)
+                bph = 100 '新ページに対応するため擬似ページphの数値変更をする。(前処理)
+                bpk = 1 : bpl = 100 : bpn = 100 '新ページに対応するため擬似ページplの数値変更をする。(前処理)
+                brj = 100 '新ページに対応するため擬似ページprjの数値変更をする。(前処理)
+                YukaKukakuHoko = 100
+                bpj = 100
+                btg = 1
+                PrintPreviewDialog1.Document = PrintDocument4 : e.HasMorePages = False : bqg = 0
+            Else
+                ' bpl = 1 and bpj = 32 make the next page leave the loop and reach the 金物図 check.
+                bpl = 1
+                bpj = bpj + 1 : e.HasMorePages = True
+            End If
+            Exit Sub
+        End If
+        bpn = bpn + 1
+        e.HasMorePages = True : Exit Sub
+平面図:
+        If Not (printPrevCtl Is Nothing) Then
+            printPrevCtl.Items(pNewName(1)).Enabled = False
+        End If
+
+        bph = 2
+        '階ページ
+        Call pICON2(e.Graphics)
+        Call WZPGPP()
+        'pKAKUをセット
+        bta = True
+        Call pKAKU17(e.Graphics)
+        Call pKAKU2(e.Graphics)
+        Call pKAKU6(e.Graphics)
+        Call pKAKU7(e.Graphics)
+        Call pKAKU8(e.Graphics)
+        Call pKAKU9(e.Graphics)
+        Call pKAKU10(e.Graphics)
+        Call pKAKU11(e.Graphics)
+        Call pKAKU15(e.Graphics)
+        Call pKAKU16(e.Graphics)
+
+        bta = False
+        ' After the last floor the sets chain in order: 面積壁長ライン図 (bpl 3), then 柱負担面積図 (bpl 4),
+        ' then either 金物図 or the end.
+        If bpn = Kaidate + 1 Then
+            bpn = 1
+            If Check面積壁長ライン図.Checked Then
+                bpk = 1
+                bpl = 3
+                e.HasMorePages = True
+                Exit Sub
+            End If
+            If Check柱負担面積図.Checked Then
+                bpk = 1
+                bpl = 4
+                e.HasMorePages = True
+                Exit Sub
+            End If
+            If CheckＮ値一覧.Checked = False _
+                Or (CheckＮ値一覧.Checked = True And Check平面図金物.Checked = False) Then
+                bph = 100 '新ページに対応するため擬似ページphの数値変更をする。(前処理)
+                bpk = 1 : bpl = 100 : bpn = 100 '新ページに対応するため擬似ページplの数値変更をする。(前処理)
+                brj = 100
+                YukaKukakuHoko = 100
+                bpj = 100
+                btg = 1
+                PrintPreviewDialog1.Document = PrintDocument4
+                e.HasMorePages = False
+                bqg = 0
+            Else
+                bpl = 1
+                bpj = bpj + 1 : e.HasMorePages = True
+            End If
+            Exit Sub
+        End If
+        ' bpl stays 2 so the next page comes back to the plan drawing for the next floor.
+        bpl = 2
+        bpn = bpn + 1
+        e.HasMorePages = True : Exit Sub
+金物図:
+        If Not (printPrevCtl Is Nothing) Then
+            printPrevCtl.Items(pNewName(1)).Enabled = False
+        End If
+        Call WZPGPK()
+        Call pICON2(e.Graphics)
+        Call WZPGPGP()
+        Call pKAKU19(e.Graphics)
+        Call pKAKU2(e.Graphics)
+        Call pKAKU6(e.Graphics)
+        Call pKAKU18(e.Graphics)
+        Call pKAKU8(e.Graphics)
+        Call pKAKU20(e.Graphics)
+        Call pKAKU11(e.Graphics)
+        Call pKAKU15(e.Graphics)
+        Call pKAKU12(e.Graphics)
+        Call pKAKU16(e.Graphics)
+        If bpn = Kaidate + 1 Then
+            bph = 100 : bpk = 1 : bpl = 100 : bpn = 100 : brj = 100 : YukaKukakuHoko = 100 : bpj = 100 : btg = 1
+            PrintPreviewDialog1.Document = PrintDocument4 : e.HasMorePages = False : bqg = 0 : Exit Sub
+        End If
+        bpn = bpn + 1
+        e.HasMorePages = True : Exit Sub
+
+壁率計算書図面:
+        If Not (printPrevCtl Is Nothing) Then
+            printPrevCtl.Items(pNewName(1)).Enabled = False
+        End If
+        Call p計算書1(e.Graphics)
+        Call WZPGP()
+        Call pKAKU21(e.Graphics)
+        Call pKAKU2(e.Graphics)
+        Call pKAKU7(e.Graphics)
+        Call pKAKU8(e.Graphics)
+        '壁率計算書図面
+        Call pZHEG(e.Graphics)
+        Call pKAKU16(e.Graphics)
+        ' This set ends without resetting the counters or switching the preview document.
+        If bpn = Kaidate + 1 Then
+            e.HasMorePages = False
+            Exit Sub
+        End If
+        bpn = bpn + 1
+        e.HasMorePages = True : Exit Sub
+ERR1:
+        MessageBox.Show(sErrmsg, TDB, MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
+    End Sub
+
+End Class

@@ -1,0 +1,84 @@
+Partial Public Class insatu
+    Inherits System.Windows.Forms.Form
+
+    Dim btomoji As String
+    Dim btData(,) As String
+    Dim btDataMax As Integer
+
+
+    Private Sub Check目次印刷_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Check目次印刷.CheckedChanged   '2013/09/13 この1行追加
+
+        '2015/12/09 ここから1グループ追加
+        If Check目次印刷.Checked = True Then
+            Checkページ印刷.Checked = True
+            Checkページ印刷.Enabled = False
+            Label11.Enabled = False
+            Text印刷開始番号.Enabled = False
+            ' Table-of-contents printing always numbers pages from 1.
+            Text印刷開始番号.Text = 1
+        Else
+            Checkページ印刷.Checked = False
+            Checkページ印刷.Enabled = True
+            Label11.Enabled = True
+            Text印刷開始番号.Enabled = True
+        End If
+        '2015/12/09 ここまで1グループ追加
+
+    End Sub
+
+    '関数 mokuji_disp　目次の一覧表示
+    Private Sub mokuji_disp()
+
+        Dim i As Integer
+        Dim j As Integer
+
+        ' Clears rows left by an earlier call so no stale entries remain.
+        For j = 0 To 50
+            For i = 0 To 4
+                btData(j, i) = ""
+            Next
+        Next
+
+        ListBox4.Items.Clear()
+
+        btDataMax = 0
+
+        If Form1.myCAD.LineCount <= 0 Then Exit Sub
+        For j = 1 To Form1.myCAD.LineCount
+            If Form1.myCAD.CadData(j, 0) = 8 Then       'CAD図形データの種類ｱ が 8:'レイヤーならば
+                '<'レイヤー名をリストボックス4に追加
+                ListBox4.Items.Add(Form1.myCAD.CadData(j, 2) + 500000 & Form1.textUtil.FieldSeparator() & (400000 - (Form1.myCAD.CadData(j, 1) + 200000)) & Form1.textUtil.FieldSeparator() & Val(Form1.myCAD.CadData(j, 9)) & Form1.textUtil.FieldSeparator() & Val(Form1.myCAD.CadData(j, 10)) & Form1.textUtil.FieldSeparator() & Val(Form1.myCAD.CadData(j, 11)))
+            End If
+        Next
+        If ListBox4.Items.Count <= 0 Then Exit Sub
+
+        '<目次表Dataにデータを取込
+        For j = 0 To ListBox4.Items.Count - 1
+            ' Only rows 0 to 50 are cleared above, so parsing stops after 51 rows.
+            If j = 51 Then Exit For
+            btomoji = ListBox4.Items(j).ToString
+
+            ' Column 2 was listed plus 500000; subtracting 500000 restores it.
+            btData(j, 0) = Val(Left(btomoji, InStr(btomoji, Form1.textUtil.FieldSeparator()) - 1)) - 500000
+            btomoji = Mid(btomoji, InStr(btomoji, Form1.textUtil.FieldSeparator()) + 1)
+            ' Column 1 was stored as 400000-(v+200000), that is 200000-v, so subtracting from
+            ' 200000 gives v back; v=30 is listed as 199970.
+            btData(j, 1) = 200000 - Val(Left(btomoji, InStr(btomoji, Form1.textUtil.FieldSeparator()) - 1))
+            btomoji = Mid(btomoji, InStr(btomoji, Form1.textUtil.FieldSeparator()) + 1)
+            btData(j, 2) = Left(btomoji, InStr(btomoji, Form1.textUtil.FieldSeparator()) - 1)
+            btomoji = Mid(btomoji, InStr(btomoji, Form1.textUtil.FieldSeparator()) + 1)
+            btData(j, 3) = Left(btomoji, InStr(btomoji, Form1.textUtil.FieldSeparator()) - 1)
+            btomoji = Mid(btomoji, InStr(btomoji, Form1.textUtil.FieldSeparator()) + 1)
+            btData(j, 4) = btomoji
+        Next
+
+        ' Up to 51 rows are filled, but the count is capped at 32.
+        If ListBox4.Items.Count > 32 Then
+            btDataMax = 32
+        Else
+            btDataMax = ListBox4.Items.Count
+        End If
+
+    End Sub
+
+End Class

@@ -1,0 +1,4 @@
+Partial Public Class kankyo
+    Inherits System.Windows.Forms.Form
+
+End Class

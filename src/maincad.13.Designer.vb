@@ -1,0 +1,51 @@
+Partial Class maincad
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Text布基礎２階重 As System.Windows.Forms.TextBox
+    Friend WithEvents Text布基礎平家重 As System.Windows.Forms.TextBox
+    Friend WithEvents Text布基礎無し長 As System.Windows.Forms.TextBox
+    Friend WithEvents Label248 As System.Windows.Forms.Label
+    Friend WithEvents Text布基礎単位重 As System.Windows.Forms.TextBox
+    Friend WithEvents Label259 As System.Windows.Forms.Label
+    Friend WithEvents Label249 As System.Windows.Forms.Label
+    Friend WithEvents Text布基礎２階長 As System.Windows.Forms.TextBox
+    Friend WithEvents Text布基礎平家長 As System.Windows.Forms.TextBox
+    Friend WithEvents Text布基礎ベース巾 As System.Windows.Forms.TextBox
+    Friend WithEvents Label250 As System.Windows.Forms.Label
+    Friend WithEvents Text布基礎立壁高2 As System.Windows.Forms.TextBox
+    Friend WithEvents Text布基礎立壁高1 As System.Windows.Forms.TextBox
+    Friend WithEvents Text布基礎立壁厚 As System.Windows.Forms.TextBox
+    Friend WithEvents Label251 As System.Windows.Forms.Label
+    Friend WithEvents Label252 As System.Windows.Forms.Label
+    Friend WithEvents Label253 As System.Windows.Forms.Label
+    Friend WithEvents Label254 As System.Windows.Forms.Label
+    Friend WithEvents Label255 As System.Windows.Forms.Label
+    Friend WithEvents Text布基礎土コン重 As System.Windows.Forms.TextBox
+    Friend WithEvents Text布基礎コン重 As System.Windows.Forms.TextBox
+    Friend WithEvents Button布基礎重量計算 As System.Windows.Forms.Button
+    Friend WithEvents Label258 As System.Windows.Forms.Label
+    Friend WithEvents Groupベタ基礎 As System.Windows.Forms.GroupBox
+    Friend WithEvents Textベタ基礎合計重量 As System.Windows.Forms.TextBox
+    Friend WithEvents Label233 As System.Windows.Forms.Label
+    Friend WithEvents Label222 As System.Windows.Forms.Label
+    Friend WithEvents Textベタ基礎内立高 As System.Windows.Forms.TextBox
+    Friend WithEvents Textベタ基礎外立高 As System.Windows.Forms.TextBox
+    Friend WithEvents Textベタ基礎内立重 As System.Windows.Forms.TextBox
+    Friend WithEvents Textベタ基礎面 As System.Windows.Forms.TextBox
+    Friend WithEvents Label212 As System.Windows.Forms.Label
+    Friend WithEvents Textベタ基礎厚 As System.Windows.Forms.TextBox
+    Friend WithEvents Textベタ基礎内立厚 As System.Windows.Forms.TextBox
+    Friend WithEvents Textベタ基礎外立厚 As System.Windows.Forms.TextBox
+    Friend WithEvents Label211 As System.Windows.Forms.Label
+    Friend WithEvents Label185 As System.Windows.Forms.Label
+    Friend WithEvents Label194 As System.Windows.Forms.Label
+    Friend WithEvents Label205 As System.Windows.Forms.Label
+    Friend WithEvents Label206 As System.Windows.Forms.Label
+    Friend WithEvents Textベタ基礎コン重 As System.Windows.Forms.TextBox
+    Friend WithEvents Textベタ基礎内立長 As System.Windows.Forms.TextBox
+    Friend WithEvents Textベタ基礎外立長 As System.Windows.Forms.TextBox
+    Friend WithEvents Label207 As System.Windows.Forms.Label
+    Friend WithEvents Textベタ基礎採用重量 As System.Windows.Forms.TextBox
+    Friend WithEvents Textベタ基礎重 As System.Windows.Forms.TextBox
+    Friend WithEvents Buttonベタ基礎重量計算 As System.Windows.Forms.Button
+End Class

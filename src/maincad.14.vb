@@ -1,0 +1,1596 @@
+Option Strict Off
+Option Explicit On
+Imports VB = Microsoft.VisualBasic
+Imports System
+Imports ma
+Partial Public Class maincad
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' One handler serves all nine view buttons. The value read from the sender through the
+    ''' property named by kff() picks the view. The first Select does the per-view entry work. The
+    ''' second Select does the shared layout for floor plans 16 to 18 and axis-frame tables 20 to
+    ''' 22. Views 15, 19 and 25 are complete after the first Select. Every sender, including the
+    ''' text box whose KeyPress is wired here, must expose that property, or CallByName throws.
+    ''' </summary>
+    Private Sub ToolStrip概要_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStrip概要.Click, ToolStrip１階.Click, ToolStrip２階.Click, ToolStrip３階.Click, ToolStripＲ階.Click, ToolStrip計算結果.Click, ToolStripＸ方向軸組.Click, ToolStripＹ方向軸組.Click, ToolStrip斜め軸組.Click, Text内壁仕上重量21.KeyPress
+        ' While jiPH is above zero the click is ignored, before any check mark or image is
+        ' touched.
+        If jiPH > 0 Then Exit Sub
+        Dim index As Integer
+        Dim Msg1 As String = ""
+        Dim 特殊壁有無
+        ' Clear every view button first so that only the view entered below ends up checked. A
+        ' case that exits early leaves all of them unchecked unless it restores one itself.
+        ToolStrip概要.Checked = False
+        ToolStrip１階.Checked = False
+        ToolStrip２階.Checked = False
+        ToolStrip３階.Checked = False
+        ToolStripＲ階.Checked = False
+        ToolStrip計算結果.Checked = False
+        ToolStripＸ方向軸組.Checked = False
+        ToolStripＹ方向軸組.Checked = False
+        ToolStrip斜め軸組.Checked = False
+
+        ToolStrip概要.Image = My.Resources.Settei1
+        ToolStrip１階.Image = My.Resources.K1f1
+        ToolStrip２階.Image = My.Resources.K2f1
+        ToolStrip３階.Image = My.Resources.K3f1
+        ToolStripＲ階.Image = My.Resources.KRf1
+        ToolStrip計算結果.Image = My.Resources.keisan01
+        ToolStripＸ方向軸組.Image = My.Resources.Xjiku1
+        ToolStripＹ方向軸組.Image = My.Resources.Yjiku1
+        ToolStrip斜め軸組.Image = My.Resources.Njiku1
+        '参考変更対応で追加++++++++++++++++
+        RadioButton床入力.Enabled = True
+        RadioButton壁入力.Enabled = True
+        RadioButton柱入力.Enabled = True
+        RadioButton梁入力.Enabled = True
+        RadioButton小屋裏物置.Enabled = True
+        RadioButton部屋線消去.Enabled = True
+        RadioButton通り芯入力.Enabled = True
+        RadioButton床面積入力.Enabled = True
+        ' Method 11 enables the load-share and wall-length tools. Floor rigidity and bearing wall
+        ' lines are enabled only for post-and-beam construction with a grade above 1. Otherwise
+        ' those two keep their previous state. Other methods disable all of them and the roof
+        ' view.
+        If Radio計算方法11.Checked Then
+            RadioButton負担.Enabled = True 'PNL対応で追加
+            RadioButton壁長ライン.Enabled = True 'PNL対応で追加   2016-04-04
+            If Radio軸組工法.Checked And (mh.TaiSinTokyu > 1 Or mh.TaiHuTokyu > 1) Then
+                RadioButton床剛性.Enabled = True   'PNL対応で追加   2016-04-04
+                RadioButton耐力壁線.Enabled = True
+            End If
+            '重量なしを選んで四分割でも面積を選択出来る様にする
+            If mh.建物重量選択Chk = True Then
+                RadioButton面積ライン.Enabled = True   '重量なしを選んで面積ラインを選択出来る様にする   2016-04-04
+            Else
+                ToolStripＲ階.Enabled = False
+                RadioButton面積ライン.Enabled = False   '重量なしを選んで面積ラインを選択出来る様にする   2016-04-04
+            End If
+        Else '★参考変更対応で追加
+            RadioButton負担.Enabled = False
+            RadioButton面積ライン.Enabled = False '計算方法2一段WPで追加   2016-04-04
+            RadioButton壁長ライン.Enabled = False 'PNL対応で追加   2016-04-04
+            RadioButton床剛性.Enabled = False       '★
+            RadioButton耐力壁線.Enabled = False     '★
+            '参考変更対応で追加┗
+            ToolStripＲ階.Enabled = False '計算方法2一段WPで追加
+        End If
+        '参考変更対応で追加++++++┗
+        RadioButton準耐力壁.Enabled = True
+
+        ベタ基礎ToolStripMenuItem.Enabled = False
+
+        '前のポイント座標記録処理
+        mh.stuvwxy = mh.HozonCHK
+        ' Together with stuvwxy on the line above, these six fields copy HozonCHK before any
+        ' routine in this handler runs. The calculation branch compares each copy with HozonCHK
+        ' again after a step, and it stops at the first mismatch. If a called routine flips
+        ' HozonCHK, the remaining steps are skipped. Setting these copies anywhere later would
+        ' defeat that check.
+        mh.stuuwxy = mh.HozonCHK
+        mh.stuvvxy = mh.HozonCHK
+        mh.stuvxxy = mh.HozonCHK
+        mh.sttvwxy = mh.HozonCHK
+        mh.stuwwxy = mh.HozonCHK
+
+        ' The handler leaves through Exit Sub in the calculation, joint and table cases whenever
+        ' an entry check fails, so the shared layout in the second Select then does not run.
+        Select Case CallByName(sender, kff(), CallType.Get)
+            Case 15 ' 2011/10/27
+                '概略入力に入った時の処理
+                If mh.DXF_HyojiChk = True And ritumen_bord.Visible = True Then
+                    RadioButton梁入力.Checked = True
+                    RadioButton床入力.Checked = True
+                    mh.DXF_HyojiChk = False
+                End If
+
+                ' iil and iij are reset on every overview entry. The floor-plan code relies on iij
+                ' being 0 to show the weight notice again.
+                iil = 0 '床入力で1階２階の壁I量を計算するようにフラグを作る
+                iij = 0  '従来の重量メッセージを出さないためのフラグ
+
+                ' Sankozu 100 with the form open means the reference drawing was opened from a
+                ' floor-plan prompt. Leaving for the overview closes it.
+                If mh.Sankozu = 100 And mh.SankoFormChk = True Then
+                    SankozuSansyo.Close()
+                End If
+                iro = False
+                mh.WorkLineCount = mh.LineCount
+                Panel床選択.Visible = False '参考移動床入力から消去するため変更
+                直下壁柱ToolStripMenuItem.Checked = False '念のために追加
+                Button接合金物一覧.Visible = False
+                ToolStrip概要.Checked = True
+                ToolStrip概要.Image = My.Resources.Settei2
+                ' JikuHyoji marks the active view: 0 for floor plans, 1 for the X table, 2 for the
+                ' Y table, 3 for the diagonal table, and 4 for the overview.
+                mh.JikuHyoji = 4
+                TabControl1.SelectedTab = TabPage1
+                If mh.KeisanHoho = 11 Then
+                    If Check布基礎概算.Checked = False Then
+                        ベタ基礎ToolStripMenuItem.Enabled = True
+                    Else
+                        ベタ基礎ToolStripMenuItem.Enabled = False
+                    End If
+                Else
+                    ベタ基礎ToolStripMenuItem.Enabled = False
+                End If
+                ListBox8.Visible = False '特殊壁一覧非表示
+                Group壁種類.Visible = False   '通常壁選択パネルを消す
+                Group壁仕様.Visible = False '壁仕様パネルを消す
+                GroupBox1.Visible = False
+                Me.GroupBox2.Visible = False
+                Panel座標面積.Visible = False '表示モード変更
+                main_bord.Visible = False '表示モード変更
+                Panel計測.Visible = False '表示モード変更
+                Group特壁倍率.Visible = False '表示モード変更
+                Group特筋かい.Visible = False '表示モード変更
+                Group小屋太陽Ｐ.Visible = False
+                sub_bord.Visible = False '表示モード変更
+                ritumen_bord.Visible = False '表示モード変更
+                ShigutiMainBord.Visible = False
+                Application.DoEvents()
+
+                Panel入力状態.Enabled = False
+                Panelグリッド分割.Enabled = False
+                Panel上下階枠.Enabled = False
+                Application.DoEvents()
+
+                GroupBox3.Visible = False
+                Me.TabControl1.Visible = True
+                StatusStrip1.Visible = False
+                List室名一覧.Visible = False
+                Panel筋かい表.Visible = False  '200603
+                Panel属性移動.Visible = False '200603
+                ToolStrip計算結果.Enabled = False
+                ToolStripＸ方向軸組.Enabled = False
+                ToolStripＹ方向軸組.Enabled = False
+                ToolStrip斜め軸組.Enabled = False
+                ToolStrip保存.Enabled = False
+                ToolStrip印刷.Enabled = False
+                ToolStrip再表示.Enabled = False
+                ToolStrip戻る.Enabled = False
+                ToolStrip標準.Enabled = False
+                ToolStrip拡大１.Enabled = False
+                ToolStrip縮小.Enabled = False
+                ToolStrip拡大２.Enabled = False
+                ToolStrip上移動.Enabled = False
+                ToolStrip下移動.Enabled = False
+                ToolStrip左移動.Enabled = False
+                ToolStrip右移動.Enabled = False
+
+                バックＤＡＴＡ読込ToolStripMenuItem.Enabled = False '200603
+                接合金物再計算ToolStripMenuItem.Enabled = False '200603
+                壁重複整理ToolStripMenuItem.Enabled = False '200603
+                部屋整理ToolStripMenuItem.Enabled = False '200603
+
+                ' ToolStrip保存 was disabled a few lines up. It is enabled again here so that saving
+                ' stays possible from the overview. The later assignment wins.
+                ToolStrip保存.Enabled = True '200603
+                上書き保存ToolStripMenuItem.Enabled = True '200603
+                名前を付けて保存ToolStripMenuItem.Enabled = True '200603
+                ＤＸＦ出力ToolStripMenuItem.Enabled = False '200603
+                倒壊解析用ToolStripMenuItem.Enabled = False '200603
+                読込バックデータ保存ToolStripMenuItem.Enabled = False '200603
+                読込バックデータ破棄ToolStripMenuItem.Enabled = False '200603
+                編集ToolStripMenuItem.Enabled = False '200603
+                通り芯編集ToolStripMenuItem.Enabled = False '200603
+                表示ToolStripMenuItem.Enabled = False '200603
+                印刷ToolStripMenuItem.Enabled = False '200603
+                Panel分割梁編集.Visible = False '200603
+                Panel梁種類.Visible = False '200603
+
+                mh.DXF_HyojiChk = False
+
+                '2行追加
+                If ToolStripStatusLabel2.Text = piq() Then
+                    '分割入力中の状態は消さない
+                Else
+                    ' Reached only when status label 2 does not hold the piq() text that the
+                    ' axis-frame tables write there. Clearing the saved texts stops a later
+                    ' floor-plan entry from restoring stale labels. When the tables were the last
+                    ' view, the saved texts are kept for the next floor plan.
+                    ikn = ""
+                    iko = ""
+                    ikp = ""
+                End If
+                '参考移動・複写しか選択できないようにする
+                If RadioButton特殊壁.Checked = True Then RadioButton選択.Checked = True
+                If RadioButton準耐力壁.Checked = True Then RadioButton選択.Checked = True
+
+                ' iqc records that the origin group was open under axis-line input. The floor-plan
+                ' code reopens the group and clears the flag when the user comes back.
+                If RadioButton通り芯入力.Checked = True And Group原点.Visible = True Then
+                    iqc = True '天井高入力後、桁行間隔入力後にコントロール開放する
+                End If
+                Group原点.Visible = False '20121017追加
+            Case 16 '' 2011/10/27
+                '伏図図面に入った時の処理
+
+                If mh.DXF_HyojiChk = True Then
+                    ritumen_bord.Visible = False
+                    RadioButton梁入力.Checked = True
+                    RadioButton床入力.Checked = True
+                End If
+                直下壁柱ToolStripMenuItem.Checked = False '念のために追加
+                ' ioj stays True until the shared floor-plan layout sets it back to False.
+                ioj = True
+                mh.Kaisu = 1
+                Call 床データ復元取得()
+
+                System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
+                '進行状況表示を追加する
+                ToolStrip１階.Checked = True
+                ToolStrip１階.Image = My.Resources.K1f2
+                mh.JikuHyoji = 0
+                ipa = 0
+                mh.Kaisu = 1
+
+                ' On the first floor, the lower-floor option is usable only in mode 20. The
+                ' upper-floor option is always enabled.
+                If mh.WorkSentakuSyile = 20 Then
+                    RadioButton下階.Enabled = True
+                    RadioButton上階.Enabled = True
+                Else
+                    RadioButton下階.Enabled = False
+                    RadioButton上階.Enabled = True
+                End If
+
+                ' In mode 12 on the first floor, only the floor area line can be chosen, and it is
+                ' selected.
+                If mh.WorkSentakuSyile = 12 Then
+                    RadioButton床面積ライン.Enabled = True
+                    RadioButton屋根ライン.Enabled = False
+                    RadioButton小屋裏ライン.Enabled = False
+                    RadioButtonバルライン.Enabled = False
+                    RadioButton床面積ライン.Checked = True
+                End If
+                If mh.WorkSentakuSyile = 13 And Check布基礎概算.Checked = True Then
+                    Group小屋太陽Ｐ.Visible = True '表示モード変更
+                End If
+                '複写追加
+                If mh.Kaidate = 0 Then
+                    全床壁柱上階複写ToolStripMenuItem.Enabled = False
+                Else
+                    全床壁柱上階複写ToolStripMenuItem.Enabled = True
+                End If
+
+                ' The reference-drawing prompt appears only when the form is closed, the drawing
+                ' has entries, and no type 13 entry exists on the current floor. A matching entry
+                ' jumps past the prompt.
+                If mh.WorkSentakuSyile = 11 And mh.WorkStyle = 31 Then  '金物参考図ボタン//201204変更
+                    If mh.SankoFormChk = True Then
+                    ElseIf mh.LineCount <> 0 Then
+                        For index = 1 To mh.LineCount
+                            If mh.CadData(index, 0) = 13 And mh.CadData(index, 8) = mh.Kaisu Then
+                                GoTo 221
+                            End If
+                        Next
+                        ' Answering Yes sets Sankozu to 100. The overview, calculation and table
+                        ' entries use that value to close the form again.
+                        Dim result As DialogResult = MessageBox.Show(pir(), kfm(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
+                        If result = DialogResult.Yes Then '「はい」が選択された時
+                            If mh.SankoFormChk = False Then '2014/03少し前の所
+                                mh.Sankozu = 100
+                                SankozuSansyo.Show()
+                            End If
+                        End If
+221:
+                    End If
+                End If
+            Case 17 '' 2011/10/27
+                '２階伏図図面に入った時の処理
+
+                If mh.DXF_HyojiChk = True Then
+                    ritumen_bord.Visible = False
+                    RadioButton梁入力.Checked = True
+                    RadioButton床入力.Checked = True
+                End If
+                mh.Kaisu = 2
+
+                Call 床データ復元取得()
+
+                System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
+                '２階伏図図面に入った時の処理
+                '進行状況表示を追加する
+                ToolStrip２階.Checked = True
+                ToolStrip２階.Image = My.Resources.K2f2
+                mh.JikuHyoji = 0
+                ipa = 0
+                mh.Kaisu = 2
+
+                RadioButton下階.Enabled = True
+                If mh.WorkSentakuSyile = 20 Then
+                    RadioButton下階.Enabled = True
+                    RadioButton上階.Enabled = True
+                Else
+                    ' When mode 20 is not selected, the upper-floor option follows the storey
+                    ' count. Other Kaidate values leave it as it was.
+                    If mh.Kaidate = 2 Then RadioButton上階.Enabled = True
+                    If mh.Kaidate = 1 Then RadioButton上階.Enabled = False
+                End If
+
+                If mh.WorkSentakuSyile = 12 Then
+                    RadioButton床面積ライン.Enabled = True
+                    RadioButton屋根ライン.Enabled = True
+                    RadioButton小屋裏ライン.Enabled = True
+                    RadioButtonバルライン.Enabled = True
+                    RadioButton床面積ライン.Checked = True
+                End If
+                If mh.WorkSentakuSyile = 13 Then
+                    Group小屋太陽Ｐ.Visible = False '表示モード変更
+                End If
+                '複写追加
+                If mh.Kaidate = 1 Then
+                    全床壁柱上階複写ToolStripMenuItem.Enabled = False
+                Else
+                    全床壁柱上階複写ToolStripMenuItem.Enabled = True
+                End If
+                If mh.WorkSentakuSyile = 11 And mh.WorkStyle = 31 Then  '金物参考図ボタン//201204変更
+                    If mh.SankoFormChk = True Then
+                    ElseIf mh.LineCount <> 0 Then
+                        For index = 1 To mh.LineCount
+                            If mh.CadData(index, 0) = 13 And mh.CadData(index, 8) = mh.Kaisu Then
+                                GoTo 222
+                            End If
+                        Next
+                        Dim result As DialogResult = MessageBox.Show(pir(), kfm(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
+                        If result = DialogResult.Yes Then '「はい」が選択された時
+                            If mh.SankoFormChk = False Then
+                                mh.Sankozu = 100
+                                SankozuSansyo.Show()
+                            End If
+                        End If
+222:
+                    End If
+                End If
+            Case 18
+                '３階伏図図面の表示は下の共通処理で行う
+            Case 25
+                'Ｒ階伏図図面に入った時の処理
+                If mh.DXF_HyojiChk = True Then
+                    ritumen_bord.Visible = False
+                    RadioButton梁入力.Checked = True
+                    RadioButton床入力.Checked = True
+                End If
+                ' The roof view is not handled in the second Select. All of its panel, menu and
+                ' toolbar setup is done inline here.
+                mh.Kaisu = 4
+                ToolStripＲ階.Checked = True
+                ToolStripＲ階.Image = My.Resources.KRf3
+                mh.JikuHyoji = 0
+                mh.Kaisu = 4
+                RadioButton床入力.Enabled = False
+                RadioButton壁入力.Enabled = False
+                RadioButton柱入力.Enabled = False
+                RadioButton梁入力.Enabled = False
+                RadioButton小屋裏物置.Enabled = False
+                RadioButton部屋線消去.Enabled = False
+                RadioButton通り芯入力.Enabled = False
+                RadioButton床面積入力.Enabled = False
+                RadioButton準耐力壁.Enabled = False
+                RadioButton床剛性.Enabled = False
+                RadioButton耐力壁線.Enabled = False
+                RadioButton壁長ライン.Enabled = False
+                RadioButton負担.Enabled = False
+                Panel上下階枠.Visible = True
+                RadioButton上階.Enabled = False
+                RadioButton床面積ライン.Enabled = False
+                RadioButtonバルライン.Enabled = False
+                RadioButton小屋裏ライン.Enabled = True
+                RadioButton屋根ライン.Enabled = True
+                RadioButton屋根ライン.Checked = True
+                mh.DXF_HyojiChk = False
+                編集ToolStripMenuItem.Enabled = True
+                通り芯編集ToolStripMenuItem.Enabled = True
+                表示ToolStripMenuItem.Enabled = True
+                印刷ToolStripMenuItem.Enabled = True
+                Panel座標面積.Visible = True
+                sub_bord.Visible = False
+                ShigutiMainBord.Visible = False
+                ritumen_bord.Visible = False
+                Button接合金物一覧.Visible = False
+                Application.DoEvents()
+                Panel入力状態.Enabled = True
+                If RadioButtonグリッド.Checked = True Then
+                    Panelグリッド分割.Enabled = True
+                End If
+                If RadioButton壁入力.Checked = True Then
+                    Panel上下階枠.Enabled = True
+                End If
+                System.Threading.Thread.Sleep(100)
+                Application.DoEvents()
+                GroupBox3.Visible = False
+                Me.TabControl1.Visible = False
+                StatusStrip1.Visible = True
+                ToolStrip計算結果.Enabled = False
+                ToolStripＸ方向軸組.Enabled = False
+                ToolStripＹ方向軸組.Enabled = False
+                ToolStrip斜め軸組.Enabled = False
+                ToolStrip保存.Enabled = True
+                ToolStrip印刷.Enabled = True
+                ToolStrip再表示.Enabled = True
+                ToolStrip標準.Enabled = True
+                ToolStrip拡大１.Enabled = True
+                ToolStrip縮小.Enabled = True
+                ToolStrip拡大２.Enabled = True
+                ToolStrip上移動.Enabled = True
+                ToolStrip下移動.Enabled = True
+                ToolStrip左移動.Enabled = True
+                ToolStrip右移動.Enabled = True
+                バックＤＡＴＡ読込ToolStripMenuItem.Enabled = True
+                接合金物再計算ToolStripMenuItem.Enabled = True
+                壁重複整理ToolStripMenuItem.Enabled = True
+                部屋整理ToolStripMenuItem.Enabled = True
+                ToolStrip保存.Enabled = True
+                上書き保存ToolStripMenuItem.Enabled = True
+                名前を付けて保存ToolStripMenuItem.Enabled = True
+                ' DXF output is offered for every method except 21. The collapse-analysis item is
+                ' on for methods 11 and 12 and off for 21. If none of the three is checked, it
+                ' keeps its previous state.
+                If Radio計算方法21.Checked = False Then
+                    ＤＸＦ出力ToolStripMenuItem.Enabled = True
+                End If
+                If Radio計算方法11.Checked = True Then
+                    倒壊解析用ToolStripMenuItem.Enabled = True
+                ElseIf Radio計算方法12.Checked = True Then
+                    倒壊解析用ToolStripMenuItem.Enabled = True
+                ElseIf Radio計算方法21.Checked = True Then
+                    倒壊解析用ToolStripMenuItem.Enabled = False
+                End If
+                If 標準壁表示ToolStripMenuItem.Checked = True Then
+                    Call tel()
+                End If
+                If 斜め壁表示ToolStripMenuItem.Checked = True Then
+                    Call tek()
+                End If
+                Panel筋かい表.Visible = False
+                If RadioButton通り芯入力.Checked = True And iqc = True Then
+                    Group原点.Visible = True
+                    iqc = False
+                End If
+                main_bord.Visible = True
+                ioj = False
+                iqd = False
+                GroupBox1.Visible = True
+                Me.GroupBox2.Visible = True
+                System.Windows.Forms.Cursor.Current = Cursors.Default
+                main_bord.Focus()
+                ' Status label 4 names the current snap mode. Mode 3 uses the selected division
+                ' count. A PointStyle outside 0 to 6 leaves the label unchanged.
+                Select Case mh.PointStyle
+                    Case 3
+                        If RadioButton２分割.Checked = True Then
+                            ToolStripStatusLabel4.Text = mxp()
+                        ElseIf RadioButton３分割.Checked = True Then
+                            ToolStripStatusLabel4.Text = pis()
+                        ElseIf RadioButton４分割.Checked = True Then
+                            ToolStripStatusLabel4.Text = pit()
+                        ElseIf RadioButton６分割.Checked = True Then
+                            ToolStripStatusLabel4.Text = piu()
+                        End If
+                    Case 0
+                        ToolStripStatusLabel4.Text = piv()
+                    Case 1
+                        ToolStripStatusLabel4.Text = piw()
+                    Case 2
+                        ToolStripStatusLabel4.Text = pix()
+                    Case 5
+                        ToolStripStatusLabel4.Text = piy()
+                    Case 6
+                        ToolStripStatusLabel4.Text = piz()
+                    Case 4
+                        ToolStripStatusLabel4.Text = pja()
+                End Select
+                ' Restore the status texts saved when an axis-frame table was entered, then clear
+                ' them so they are restored only once.
+                If ikn <> "" Then
+                    ToolStripStatusLabel1.Text = ikn
+                    ToolStripStatusLabel2.Text = iko
+                    ToolStripStatusLabel3.Text = ikp
+                    ikn = ""
+                    iko = ""
+                    ikp = ""
+                End If
+                ' Checking Y and then X makes X the checked direction again and fires its
+                ' CheckedChanged, even if X was already checked, as long as both buttons share a
+                ' container.
+                If mh.WorkSentakuSyile = 5 Then
+                    RadioButtonＹ方向.Checked = True
+                    RadioButtonＸ方向.Checked = True
+                End If
+                If mh.WorkSentakuSyile = 13 Then
+                    Group小屋太陽Ｐ.Visible = False
+                End If
+            Case 19  ''' 2011/10/27
+                '計算結果表示に入った時の処理  2018
+                tcx()
+
+                ' KekkaFormChk 0 opens the calculation results. KekkaFormChk 1 opens the joint
+                ' results.
+                If mh.KekkaFormChk = 0 Then
+                    ' Val returns 0 for an empty or non-numeric label. In that case the notice
+                    ' depends on the method and weight choice, and the handler exits with no view
+                    ' button checked.
+                    If Val(Label地震１階.Text) = 0 Then
+                        If mh.KeisanHoho = 11 Then
+                            If mh.建物重量選択Chk = True Then
+                                MessageBox.Show(pjb(), ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                            ElseIf mh.建物重量選択Chk = False Then
+                                MessageBox.Show(pjc(), ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                            End If
+                        ElseIf mh.KeisanHoho = 12 Then
+                            If mh.建物重量選択3Chk = 1 Then
+                                MessageBox.Show(pjd(), ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                            ElseIf mh.建物重量選択3Chk = 2 Then
+                                MessageBox.Show(pje(), ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                            ElseIf mh.建物重量選択3Chk = 3 Then
+                                MessageBox.Show(pjf(), ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                            End If
+                        End If
+                        Exit Sub
+                    End If
+                    ' Frame-wall construction skips the storey height check.
+                    If Radio枠組壁工法.Checked = True Then GoTo 300  '20030717追加
+                    '階高チェック必要 2011/07
+                    Call tld()
+                    ' When iim is False after tld, the height warnings and tkz are skipped.
+                    If iim = False Then GoTo 300
+                    ' The warning fires above 3500, but the extra check tkz only runs when some
+                    ' height exceeds 3200. For example, a two-storey house with heights 3300 and
+                    ' 2800 gets no warning but still runs tkz. With Kaidate 2, neither skip line
+                    ' below matches, so tkz always runs.
+                    If mh.Kaidate = 0 And Val(Text階高平家.Text) > 3500 Then
+                        MessageBox.Show(pjg(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                    ElseIf mh.Kaidate = 1 And Val(Text階高１階.Text) > 3500 Or Val(Text階高２階.Text) > 3500 Then
+                        MessageBox.Show(pjg(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                    End If
+                    If (mh.Kaidate = 0 And Val(Text階高平家.Text) <= 3200) Then GoTo 300
+                    If (mh.Kaidate = 1 And Val(Text階高１階.Text) <= 3200 And Val(Text階高２階.Text) <= 3200) Then GoTo 300
+                    Call tkz()
+300:
+                    ' The weight is computed and split onto each floor before any wall calculation
+                    ' reads it.
+                    If mh.Hoho1JurypChk = True Then
+                        Call tig() '計算前に重量計算する
+                        Call tih()   '各床に分配する
+                    End If
+
+                    If mh.Sankozu = 100 And mh.SankoFormChk = True Then
+                        SankozuSansyo.Close()
+                    End If
+                    iro = False
+                    原点移動ToolStripMenuItem.Enabled = False '20071228 追加
+                    データ２点移動ToolStripMenuItem.Enabled = False  '20071228 追加
+                    バックＤＡＴＡ読込ToolStripMenuItem.Enabled = False  '20071228 追加
+
+                    ToolStrip計算結果.Checked = True
+                    ToolStrip計算結果.Image = My.Resources.keisan02
+
+                    ' This check and the following ones stop the calculation as soon as HozonCHK
+                    ' no longer matches the copy taken at the top.
+                    If mh.sttvwxy <> mh.HozonCHK Then Exit Sub
+                    Call tnt()
+                    If mh.stuvwxy <> mh.HozonCHK Then Exit Sub
+                    ' An empty drawing has nothing to calculate. The floor button matching Kaisu
+                    ' is restored instead of the results button.
+                    If mh.LineCount = 0 Then
+                        ToolStrip計算結果.Checked = False
+                        ToolStrip計算結果.Image = My.Resources.keisan01
+                        Select Case mh.Kaisu
+                            Case 1
+                                ToolStrip１階.Checked = True
+                                ToolStrip１階.Image = My.Resources.K1f2
+                            Case 2
+                                ToolStrip２階.Checked = True
+                                ToolStrip２階.Image = My.Resources.K2f2
+                            Case 3
+                                ToolStrip３階.Checked = True
+                                ToolStrip３階.Image = My.Resources.K3f2
+                            Case 4
+                                ToolStripＲ階.Checked = True
+                                ToolStripＲ階.Image = My.Resources.KRf3
+                        End Select
+                        Exit Sub
+                    End If
+                    If mh.stuvxxy <> mh.HozonCHK Then
+                        Exit Sub
+                    End If
+                    ' Each view keeps its own counter: Kaisu11 here, and Kaisu21, Kaisu31, Kaisu32
+                    ' and Kaisu33 further down. The counter is never reset in this handler.
+                    ' Entries one to five show the remaining count 5 - n, so the first shows 4 and
+                    ' the fifth shows 0. The sixth and later entries show pjj() and stop before
+                    ' any calculation.
+                    If mh.HozonCHK = True Then
+                        mh.Kaisu11 = mh.Kaisu11 + 1
+                        If mh.Kaisu11 < 6 Then
+                            MessageBox.Show(pjh() & (5 - mh.Kaisu11) & pji(), ғ(), _
+                            MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                        Else
+                            MessageBox.Show(pjj(), ғ(), _
+                            MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                            Exit Sub
+                        End If
+                    End If
+                    ' Scan type 4 entries for lines that are almost, but not exactly, parallel to
+                    ' an axis. Either the X spread (columns 1 and 3) or the Y spread (columns 2
+                    ' and 4) must be non-zero and no more than 100. For example, (0,0)-(3640,50)
+                    ' has a Y spread of 50 and is flagged, while (0,0)-(3640,0) is not. The first
+                    ' hit jumps to 502, so the notice is shown at most once.
+                    For index = 1 To mh.LineCount
+
+                        If mh.CadData(index, 0) = 4 Then
+                            If (Math.Abs(mh.CadData(index, 1) - mh.CadData(index, 3)) <> 0) _
+                            And Math.Abs(mh.CadData(index, 1) - mh.CadData(index, 3)) <= 100 Then
+                                GoTo 502
+                            End If
+                            If (Math.Abs(mh.CadData(index, 2) - mh.CadData(index, 4)) <> 0) _
+                            And Math.Abs(mh.CadData(index, 2) - mh.CadData(index, 4)) <= 100 Then
+                                GoTo 502
+                            End If
+                        End If
+                    Next
+                    GoTo 503
+502:
+                    ' The near-axis notice is skipped entirely if HozonCHK changed since the
+                    ' start.
+                    If mh.stuwwxy <> mh.HozonCHK Then
+                        Exit Sub
+                    End If
+                    MessageBox.Show(onq(), onr(), _
+                    MessageBoxButtons.OK, MessageBoxIcon.Information)
+503:
+                    Call tlm()
+                    If mh.stuuwxy <> mh.HozonCHK Then
+                        Exit Sub
+                    End If
+                    Call tcp()
+                    ProgressBar進捗.Minimum = 0
+                    ProgressBar進捗.Maximum = 100
+                    If mh.stuvvxy <> mh.HozonCHK Then
+                        Exit Sub
+                    End If
+                    ' The progress bar moves 0, 10, 20, 30, 50, 60, 70, 80 and 100 as the steps
+                    ' below complete.
+                    ProgressBar進捗.Value = 0
+                    Label進捗.Text = pjk()
+                    Panel進捗.Visible = True
+                    Call tll()
+                    ProgressBar進捗.Value = 10
+                    Call toy()
+
+                    '2004.02.11・・・・・・・・
+                    Call tgj() '小屋梁、胴差、梁が一致していない点の確認
+
+                    ProgressBar進捗.Value = 20
+                    Call tpb()
+
+                    ProgressBar進捗.Value = 30
+
+                    Call tpa()
+
+                    ProgressBar進捗.Value = 50
+
+
+                    ' The results labels show wall amounts in modes 1 and 9, floor area in mode 0,
+                    ' and attic area in mode 6. Method 21 leaves the wall labels as they are.
+                    If mh.WorkSentakuSyile = 1 Then
+                        Select Case mh.KeisanHoho
+                            Case 21
+                            Case Else
+                                Label壁量Ｘ.Text = Format(mh.Seino_SumKabeRyoX(mh.Kaisu), kfa())
+                                Label壁量Ｙ.Text = Format(mh.Seino_SumKabeRyoY(mh.Kaisu), kfa())
+                        End Select
+                    ElseIf mh.WorkSentakuSyile = 0 Then
+                        If 小屋裏面積含床面積ToolStripMenuItem.Checked = True Then
+                            Label壁量Ｘ.Text = Format(mh.SumYukaMenseki(mh.Kaisu), kfa())
+                        Else
+                            Label壁量Ｘ.Text = Format(mh.重床面積(mh.Kaisu), kfa())
+                        End If
+                    ElseIf mh.WorkSentakuSyile = 6 Then
+                        Label壁量Ｘ.Text = Format(mh.KoyauraMenseki(mh.Kaisu), kfa())
+                    ElseIf mh.WorkSentakuSyile = 9 Then 'P.P.Wall
+                        Select Case mh.KeisanHoho
+                            Case 21
+                            Case Else
+                                Label壁量Ｘ.Text = Format(mh.Seino_SumKabeRyoX(mh.Kaisu), kfa())
+                                Label壁量Ｙ.Text = Format(mh.Seino_SumKabeRyoY(mh.Kaisu), kfa())
+                        End Select
+                    End If
+                    ファイルToolStripMenuItem.Enabled = False '20071229追加 
+                    読込履歴ToolStripMenuItem.Enabled = False '20071229追加 
+                    編集ToolStripMenuItem.Enabled = False '20071229追加 
+                    通り芯編集ToolStripMenuItem.Enabled = False '20071229追加 
+                    表示ToolStripMenuItem.Enabled = False '20071229追加 
+                    印刷ToolStripMenuItem.Enabled = False '20071229追加 
+                    環境設定ToolStripMenuItem.Enabled = False '20071229追加 
+                    ヘルプToolStripMenuItem.Enabled = False '20071229追加 
+                    ' The main window is locked while the results are open. Menus, panels, the
+                    ' toolbar and the drawing are all disabled before the calculation starts.
+                    Application.DoEvents()
+                    Panel入力状態.Enabled = False
+                    GroupBox1.Enabled = False
+                    Me.GroupBox2.Enabled = False
+                    Panel上下階枠.Enabled = False
+                    Button接合金物一覧.Enabled = False
+                    Me.ToolStrip1.Enabled = False '20080115追加
+                    Panel座標面積.Enabled = False
+                    main_bord.Enabled = False
+                    Me.TabControl1.Enabled = False
+
+                    Call tci() '4321  'ここに計算処理開始
+                    '        ここに計算処理終了
+                    Call tcj() '6543　少し待つ
+                    ProgressBar進捗.Value = 60
+                    Call tch()
+
+                    ProgressBar進捗.Value = 70
+
+                    Call tcn()
+                    ProgressBar進捗.Value = 80
+
+                    ' Each floor with more than 60 floor entries gets its own warning. Floors 1 to
+                    ' 3 are checked separately.
+                    If mh.YukaMaisu(1) > 60 Then
+                        MessageBox.Show(pdu() & mh.YukaMaisu(1) & pdv() & pdw() & "" & pdw() & pdx(), ª(), _
+                        MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    End If
+                    If mh.YukaMaisu(2) > 60 Then
+                        MessageBox.Show(pdy() & mh.YukaMaisu(2) & pdv() & pdw() & "" & pdw() & pdx(), ª(), _
+                        MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    End If
+                    If mh.YukaMaisu(3) > 60 Then
+                        MessageBox.Show(pdz() & mh.YukaMaisu(3) & pdv() & pdw() & "" & pdw() & pdx(), ª(), _
+                        MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    End If
+
+                    Call tmn()
+                    Call tmo()
+                    Call tmp()
+
+                    Call tdr()
+
+                    Call tdq() '上代の数字をモデル圧縮時の出力データに合わせる
+                    ProgressBar進捗.Value = 100
+
+                    Panel進捗.Visible = False
+                    keisan_kekka.Show()
+                ElseIf mh.KekkaFormChk = 1 Then
+                    '接合部図面に入った時の処理
+                    If mh.HozonCHK = True Then
+                        ' The joint view has its own entry counter and the same five-entry rule as
+                        ' the results view.
+                        mh.Kaisu21 = mh.Kaisu21 + 1
+                        If mh.Kaisu21 < 6 Then
+                            MessageBox.Show(pjh() & (5 - mh.Kaisu21) & pji(), ғ(), _
+                            MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                        Else
+                            MessageBox.Show(pjj(), ғ(), _
+                            MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                            Exit Sub '上代計算未済ならここで中止
+                        End If
+                    End If
+                    ファイルToolStripMenuItem.Enabled = False '20071229追加 
+                    読込履歴ToolStripMenuItem.Enabled = False '20071229追加 
+                    編集ToolStripMenuItem.Enabled = False '20071229追加 
+                    通り芯編集ToolStripMenuItem.Enabled = False '20071229追加 
+                    表示ToolStripMenuItem.Enabled = False '20071229追加 
+                    印刷ToolStripMenuItem.Enabled = False '20071229追加 
+                    環境設定ToolStripMenuItem.Enabled = False '20071229追加 
+                    ヘルプToolStripMenuItem.Enabled = False '20071229追加 
+                    Application.DoEvents()
+                    Panel入力状態.Enabled = False
+                    GroupBox1.Enabled = False
+                    Me.GroupBox2.Enabled = False
+                    Panel上下階枠.Enabled = False
+                    Button接合金物一覧.Enabled = False
+                    Me.ToolStrip1.Enabled = False '20080115追加
+                    Panel座標面積.Enabled = False
+                    main_bord.Enabled = False
+
+                    Application.DoEvents()
+                    '2013/12軸組完成外 必要ならWPをP.Wに書き込み
+                    mh.TairyokuKabekaisu = mh.Kaisu
+                    ' TairyokuKabekaisu is set to the current floor just before tok runs.
+                    Call tok()
+
+                    ' tmq runs only for two-storey buildings. It must stay between tok and tpc.
+                    If mh.Kaidate = 1 Then Call tmq()  'この位置が肝心
+                    Call tpc()
+                    SetugoKekka.Show()
+                    Exit Sub
+                End If
+            Case 20  ''' 2011/10/27
+                'X方向軸組表に入った時の処理
+                If mh.LineCount <> 0 Then
+                    '枠組は入力出来無いので戻らせる 2015/11
+                    If Radio枠組壁工法.Checked = True Then
+                        Exit Sub
+                    End If
+                    '2行消し表示する//
+                    'X方向軸組表に入る処理
+                    mh.YTori = 0
+                    ' YTori becomes the smallest column 9 value among axis rows with type 2 in
+                    ' column 0 and 2 in column 7. For example, the values 3, 1 and 2 give 1. If no
+                    ' row matches, YTori stays 0, which brings up the message and sends the view
+                    ' back to the previous one.
+                    For index = 1 To mh.SinCount
+                        If mh.SinData(index, 0) = 2 And mh.SinData(index, 7) = 2 Then
+                            If mh.YTori = 0 Then
+                                mh.YTori = mh.SinData(index, 9)
+                            Else
+                                If mh.YTori > mh.SinData(index, 9) Then
+                                    mh.YTori = mh.SinData(index, 9)
+                                End If
+                            End If
+                        End If
+                    Next
+                    ' A positive YTori opens the table. Otherwise a message is shown and the
+                    ' previous view is restored.
+                    If mh.YTori > 0 Then GoTo 320
+                    MessageBox.Show(µС(), kfm(), _
+                    MessageBoxButtons.OK, _
+                    MessageBoxIcon.Exclamation)
+                End If
+                '前の表示に戻す
+                If ipa = 0 Then
+                    ' ipa holds the last table view, with 0 meaning a floor plan. The button that
+                    ' matches it is rechecked because all buttons were cleared at the top.
+                    mh.JikuHyoji = 0
+                    Select Case mh.Kaisu
+                        Case 1
+                            ToolStrip１階.Checked = True
+                            ToolStrip１階.Image = My.Resources.K1f2
+                        Case 2
+                            ToolStrip２階.Checked = True
+                            ToolStrip２階.Image = My.Resources.K2f2
+                        Case 3
+                            ToolStrip３階.Checked = True
+                            ToolStrip３階.Image = My.Resources.K3f2
+                        Case 4
+                            ToolStripＲ階.Checked = True
+                            ToolStripＲ階.Image = My.Resources.KRf3
+                    End Select
+                ElseIf ipa = 2 Then
+                    ToolStripＹ方向軸組.Checked = True
+                ElseIf ipa = 3 Then
+                    ToolStrip斜め軸組.Checked = True
+                End If
+                Exit Sub
+320:
+                Call tmn() '壁有り登録をクリアーに変更20070316
+                If mh.Sujikai900MimanChkX1 = True Then
+
+                    MessageBox.Show(pco(), pcp(), _
+                    MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                End If
+                If mh.Sujikai900MimanChkX2 = True Then
+
+                    MessageBox.Show(pcq(), pcp(), _
+                    MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                End If
+                If mh.Sujikai900MimanChkX3 = True Then
+
+                    MessageBox.Show(pcr(), pcp(), _
+                    MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                End If
+                Call tfv() '20070209追加
+                System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
+
+                ToolStripＸ方向軸組.Checked = True
+                ToolStripＸ方向軸組.Image = My.Resources.Xjiku2
+                ' ipa and JikuHyoji are set before the counter check, so a stop on the sixth entry
+                ' still records the X table as current.
+                ipa = 1
+                mh.JikuHyoji = 1
+                ' The X table has its own counter, Kaisu31. The Y table uses Kaisu32 and the
+                ' diagonal table uses Kaisu33.
+                If mh.HozonCHK = True Then
+                    mh.Kaisu31 = mh.Kaisu31 + 1
+                    If mh.Kaisu31 < 6 Then
+                        MessageBox.Show(pjh() & (5 - mh.Kaisu31) & pji(), ғ(), _
+                        MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                    Else
+                        MessageBox.Show(pjj(), ғ(), _
+                        MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                        Exit Sub '計算未済ならここで中止
+                    End If
+                End If
+            Case 21  ''' 2011/10/27
+                'Y方向軸組表に入った時の処理
+                If mh.LineCount <> 0 Then
+                    '枠組は入力出来無いので戻らせる 2015/11
+                    If Radio枠組壁工法.Checked = True Then
+                        Exit Sub
+                    End If
+                    mh.XTori = 0
+                    For index = 1 To mh.SinCount
+                        If mh.SinData(index, 0) = 1 And mh.SinData(index, 7) = 2 Then
+                            If mh.XTori = 0 Then
+                                mh.XTori = mh.SinData(index, 9)
+                            Else
+                                If mh.XTori > mh.SinData(index, 9) Then
+                                    mh.XTori = mh.SinData(index, 9)
+                                End If
+                            End If
+                        End If
+                    Next
+                    If mh.XTori > 0 Then GoTo 321
+                    MessageBox.Show(µС(), kfm(), _
+                    MessageBoxButtons.OK, _
+                    MessageBoxIcon.Exclamation)
+                End If
+                '前の表示に戻す
+                If ipa = 0 Then
+                    mh.JikuHyoji = 0
+                    Select Case mh.Kaisu
+                        Case 1
+                            ToolStrip１階.Checked = True
+                            ToolStrip１階.Image = My.Resources.K1f2
+                        Case 2
+                            ToolStrip２階.Checked = True
+                            ToolStrip２階.Image = My.Resources.K2f2
+                        Case 3
+                            ToolStrip３階.Checked = True
+                            ToolStrip３階.Image = My.Resources.K3f2
+                        Case 4
+                            ToolStripＲ階.Checked = True
+                            ToolStripＲ階.Image = My.Resources.KRf3
+                    End Select
+                ElseIf ipa = 1 Then
+                    ToolStripＸ方向軸組.Checked = True
+                ElseIf ipa = 3 Then
+                    ToolStrip斜め軸組.Checked = True
+                End If
+                Exit Sub
+321:
+                Call tmo() '壁有り登録20070316
+                If mh.Sujikai900MimanChkY1 = True Then
+
+                    MessageBox.Show(pcs(), pcp(), _
+                    MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                End If
+                If mh.Sujikai900MimanChkY2 = True Then
+
+                    MessageBox.Show(pct(), pcp(), _
+                    MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                End If
+                If mh.Sujikai900MimanChkY3 = True Then
+
+                    MessageBox.Show(pcu(), pcp(), _
+                    MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                End If
+                Call tfv() '20070209追加
+                System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
+
+                ToolStripＹ方向軸組.Checked = True
+                ToolStripＹ方向軸組.Image = My.Resources.Yjiku2
+                ipa = 2
+                mh.JikuHyoji = 2
+                If mh.HozonCHK = True Then '計算必要性
+                    mh.Kaisu32 = mh.Kaisu32 + 1
+                    If mh.Kaisu32 < 6 Then
+                        MessageBox.Show(pjh() & (5 - mh.Kaisu32) & pji(), ғ(), _
+                        MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                    Else
+                        MessageBox.Show(pjj(), ғ(), _
+                        MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                        Exit Sub '計算未済ならここで中止
+                    End If
+                End If
+            Case 22  ''' 2011/10/27
+                '斜め軸組み表に入った時の処理
+                If mh.LineCount <> 0 Then
+                    '枠組は入力出来無いので戻らせる 2015/11
+                    If Radio枠組壁工法.Checked = True Then
+                        Exit Sub
+                    End If
+                    ' With no diagonal axes, a message is shown and the previous view is restored.
+                    ' Otherwise NTori starts at 1.
+                    If mh.NanameSinCount = 0 Then
+                        MessageBox.Show(pjl(), kfm(), _
+                        MessageBoxButtons.OK, _
+                        MessageBoxIcon.Exclamation)
+                    Else
+                        mh.NTori = 1
+                        GoTo 322
+                    End If
+                End If
+                '前の表示に戻す
+                If ipa = 0 Then
+                    mh.JikuHyoji = 0
+                    Select Case mh.Kaisu
+                        Case 1
+                            ToolStrip１階.Checked = True
+                            ToolStrip１階.Image = My.Resources.K1f2
+                        Case 2
+                            ToolStrip２階.Checked = True
+                            ToolStrip２階.Image = My.Resources.K2f2
+                        Case 3
+                            ToolStrip３階.Checked = True
+                            ToolStrip３階.Image = My.Resources.K3f2
+                        Case 4
+                            ToolStripＲ階.Checked = True
+                            ToolStripＲ階.Image = My.Resources.KRf3
+                    End Select
+                ElseIf ipa = 1 Then
+                    ToolStripＸ方向軸組.Checked = True
+                ElseIf ipa = 2 Then
+                    ToolStripＹ方向軸組.Checked = True
+                End If
+                Exit Sub
+322:
+                Call tmp() '壁有り登録20070316
+                If mh.Sujikai900MimanChkN1 = True Then
+
+                    MessageBox.Show(pcv(), pcp(), _
+                    MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                End If
+                If mh.Sujikai900MimanChkN2 = True Then
+
+                    MessageBox.Show(pcv(), pcp(), _
+                    MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                End If
+                If mh.Sujikai900MimanChkN3 = True Then
+
+                    MessageBox.Show(pcv(), pcp(), _
+                    MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                End If
+                Call tfv() '20070209追加
+                System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
+
+                ToolStrip斜め軸組.Checked = True
+                ToolStrip斜め軸組.Image = My.Resources.Njiku2
+                ' JikuHyoji 3 keeps the diagonal table out of the X and Y steps in the shared
+                ' table layout.
+                mh.JikuHyoji = 3
+                If mh.HozonCHK = True Then '計算必要性
+                    mh.Kaisu33 = mh.Kaisu33 + 1
+                    If mh.Kaisu33 < 6 Then
+                        MessageBox.Show(pjh() & (5 - mh.Kaisu33) & pji(), ғ(), _
+                        MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                    Else
+                        MessageBox.Show(pjj(), ғ(), _
+                        MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                        Exit Sub '計算未済ならここで中止
+                    End If
+                End If
+                Panel筋かい表.Visible = False '2006/03/13
+                サブパネルButton.Enabled = False
+        End Select
+
+        Select Case CallByName(sender, kff(), CallType.Get)
+            Case 16 To 18
+                '伏図図面の共通表示処理
+                Call tnl()
+                ' iij is reset to 0 only when the overview is entered. The missing-weight notice
+                ' therefore appears once per overview visit, not on every floor switch.
+                If Val(Label地震１階.Text) = 0 And iij = 0 Then
+                    iij = 1
+                    If mh.KeisanHoho = 11 Then
+                        If mh.建物重量選択Chk = True Then
+                            MessageBox.Show(pjb(), ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                        ElseIf mh.建物重量選択Chk = False Then
+                            MessageBox.Show(pjc(), ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                        End If
+                    ElseIf mh.KeisanHoho = 12 Then
+                        If mh.建物重量選択3Chk = 1 Then
+                            MessageBox.Show(pjd(), ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                        ElseIf mh.建物重量選択3Chk = 2 Then
+                            MessageBox.Show(pje(), ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                        ElseIf mh.建物重量選択3Chk = 3 Then
+                            MessageBox.Show(pjf(), ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                        End If
+                    End If
+                End If
+                Call tfh()
+                mh.DXF_HyojiChk = False
+                iro = False
+                mh.WorkLineCount = mh.LineCount
+                編集ToolStripMenuItem.Enabled = True
+                通り芯編集ToolStripMenuItem.Enabled = True
+                表示ToolStripMenuItem.Enabled = True
+                印刷ToolStripMenuItem.Enabled = True
+                Panel座標面積.Visible = True
+                sub_bord.Visible = False
+                ShigutiMainBord.Visible = False
+                ritumen_bord.Visible = False
+                ' The joint list button appears only for one- or two-storey post-and-beam
+                ' buildings that have at least one axis row with 2 in column 7.
+                If mh.Kaidate < 2 And mh.SinCount > 0 Then
+                    For index = 1 To mh.SinCount
+                        If mh.SinData(index, 7) = 2 Then
+                            GoTo 410
+                        End If
+                    Next
+                    Button接合金物一覧.Visible = False
+                    GoTo 411
+410:
+                    If Radio軸組工法.Checked = True Then
+                        Button接合金物一覧.Visible = True
+                    End If
+                Else
+                    Button接合金物一覧.Visible = False
+                End If
+411:
+                直下壁柱ToolStripMenuItem.Enabled = False
+                直下壁柱ToolStripMenuItem.Checked = False
+                If Radio軸組工法.Checked = True Then
+                    筋かい方向表示ToolStripMenuItem.Enabled = True
+                    RadioButton柱入力.Enabled = True
+                    RadioButton梁入力.Enabled = True
+                    耐力壁配置確認ToolStripMenuItem.Enabled = True
+                    If mh.WorkSentakuSyile = 1 Then
+                        If mh.Kaidate = 0 Then
+                            If Val(Text階高平家.Text) > 3200 Then
+                                階高変更低減ToolStripMenuItem.Visible = True
+                            End If
+                        ElseIf mh.Kaidate = 1 Then
+                            If Val(Text階高１階.Text) > 3200 Or Val(Text階高２階.Text) > 3200 Then
+                                階高変更低減ToolStripMenuItem.Visible = True
+                            End If
+                        End If
+                        If mh.Kaisu = 2 Or mh.Kaisu = 3 Then
+                            直下壁柱ToolStripMenuItem.Enabled = True
+                        End If
+                    End If
+                Else
+                    筋かい方向表示ToolStripMenuItem.Enabled = False
+                    RadioButton柱入力.Enabled = False
+                    RadioButton梁入力.Enabled = False
+                    耐力壁配置確認ToolStripMenuItem.Enabled = False
+                End If
+                Application.DoEvents()
+                Panel入力状態.Enabled = True
+                If RadioButtonグリッド.Checked = True Then
+                    Panelグリッド分割.Enabled = True
+                End If
+                If RadioButton壁入力.Checked = True Then
+                    Panel上下階枠.Enabled = True
+                End If
+                System.Threading.Thread.Sleep(100)
+                Application.DoEvents()
+                GroupBox3.Visible = False
+                Me.TabControl1.Visible = False
+                StatusStrip1.Visible = True
+                ' Area-line and wall-length modes disable the results and all table buttons. In
+                ' other modes, the tables follow the construction type only while WorkSentakuSyile
+                ' is below 8. At 8 or above, they keep their previous state.
+                If RadioButton面積ライン.Checked Or RadioButton壁長ライン.Checked Then
+                    ToolStrip計算結果.Enabled = False
+                    ToolStripＸ方向軸組.Enabled = False
+                    ToolStripＹ方向軸組.Enabled = False
+                    ToolStrip斜め軸組.Enabled = False
+                Else
+                    ToolStrip計算結果.Enabled = True
+                    ' Frame-wall construction, checked just below, disables the tables in every
+                    ' case.
+                    If mh.WorkSentakuSyile < 8 Then
+                        If Radio軸組工法.Checked = True Then
+                            ToolStripＸ方向軸組.Enabled = True
+                            ToolStripＹ方向軸組.Enabled = True
+                            ToolStrip斜め軸組.Enabled = True
+                        Else
+                            ToolStripＸ方向軸組.Enabled = False
+                            ToolStripＹ方向軸組.Enabled = False
+                            ToolStrip斜め軸組.Enabled = False
+                        End If
+                    End If
+                End If
+                If Radio枠組壁工法.Checked = True Then
+                    ToolStripＸ方向軸組.Enabled = False
+                    ToolStripＹ方向軸組.Enabled = False
+                    ToolStrip斜め軸組.Enabled = False
+                End If
+                If mh.WorkSentakuSyile = 0 And (RadioButton移動.Checked Or RadioButton複写.Checked) Then
+                    Panel床選択.Visible = True
+                Else
+                    Panel床選択.Visible = False
+                End If
+                If mh.WorkStyle = 34 Then
+                    Group特壁倍率.Visible = True
+                    Group特筋かい.Visible = True
+                Else
+                    Group特壁倍率.Visible = False
+                    Group特筋かい.Visible = False
+                End If
+                ToolStrip保存.Enabled = True
+                ToolStrip印刷.Enabled = True
+                ToolStrip再表示.Enabled = True
+                ToolStrip標準.Enabled = True
+                ToolStrip拡大１.Enabled = True
+                ToolStrip縮小.Enabled = True
+                ToolStrip拡大２.Enabled = True
+                ToolStrip上移動.Enabled = True
+                ToolStrip下移動.Enabled = True
+                ToolStrip左移動.Enabled = True
+                ToolStrip右移動.Enabled = True
+                バックＤＡＴＡ読込ToolStripMenuItem.Enabled = True
+                接合金物再計算ToolStripMenuItem.Enabled = True
+                壁重複整理ToolStripMenuItem.Enabled = True
+                部屋整理ToolStripMenuItem.Enabled = True
+                ToolStrip保存.Enabled = True
+                上書き保存ToolStripMenuItem.Enabled = True
+                名前を付けて保存ToolStripMenuItem.Enabled = True
+                If Radio計算方法21.Checked = False Then
+                    ＤＸＦ出力ToolStripMenuItem.Enabled = True
+                End If
+                If Radio計算方法11.Checked = True Then
+                    倒壊解析用ToolStripMenuItem.Enabled = True
+                ElseIf Radio計算方法12.Checked = True Then
+                    倒壊解析用ToolStripMenuItem.Enabled = True
+                ElseIf Radio計算方法21.Checked = True Then
+                    倒壊解析用ToolStripMenuItem.Enabled = False
+                End If
+                If 標準壁表示ToolStripMenuItem.Checked = True Then
+                    Call tel()
+                End If
+                If 斜め壁表示ToolStripMenuItem.Checked = True Then
+                    Call tek()
+                End If
+                ' The brace table is pinned to the top right corner of the drawing.
+                Panel筋かい表.Left = main_bord.Left + main_bord.Width - Panel筋かい表.Width
+                Panel筋かい表.Top = main_bord.Top
+                ' Under wall input the brace table is forced visible unless standard walls are
+                ' shown. With standard walls, it is shown only if the sub-panel menu is checked
+                ' and the construction is post-and-beam. Other input modes hide it.
+                If RadioButton壁入力.Checked = True Then
+                    If 標準壁表示ToolStripMenuItem.Checked = True Then
+                        If Panel筋かい表.Visible = False And サブパネルToolStripMenuItem.Checked = True Then
+                            If Radio軸組工法.Checked = True Then
+                                Panel筋かい表.Visible = True
+                                サブパネルToolStripMenuItem.Enabled = True
+                            End If
+                        End If
+                    Else
+                        Panel筋かい表.Visible = True
+                    End If
+                ElseIf Panel筋かい表.Visible = True Then
+                    Panel筋かい表.Visible = False
+                    サブパネルToolStripMenuItem.Enabled = False
+                End If
+                ' Reopen the origin group left open under axis-line input when the overview was
+                ' entered, and do it only once.
+                If RadioButton通り芯入力.Checked = True And iqc = True Then
+                    Group原点.Visible = True
+                    iqc = False
+                End If
+                ' The room name list appears only for triangle or rectangle floor input in mode 0.
+                ' The selected room name, or an empty string, is copied to Situmei1.
+                If mh.WorkSentakuSyile = 0 And (RadioButton三角床.Checked Or RadioButton四角床.Checked) Then
+                    If mh.WorkSentakuSyile = 0 Then
+                        List室名一覧.Visible = True
+                    Else
+                        List室名一覧.Visible = False
+                    End If
+                    If List室名一覧.SelectedItems.Count > 0 Then
+                        mh.Situmei1 = List室名一覧.SelectedItem.ToString()
+                    Else
+                        mh.Situmei1 = ""
+                    End If
+                Else
+                    List室名一覧.Visible = False
+                End If
+                If mh.WorkSentakuSyile = 20 Then
+                    If mh.WorkStyle = 20 Then
+                        Panel梁種類.Visible = True
+                    End If
+                    Panel分割梁編集.Visible = True
+                End If
+                ' The room list fills the space down to the joint list button with a 2-pixel gap,
+                ' or down to the bottom of the drawing. For example, a button top of 600 and a
+                ' list top of 200 give a height of 398.
+                If Button接合金物一覧.Visible = True Then
+                    List室名一覧.Height = Button接合金物一覧.Top - List室名一覧.Top - 2
+                Else
+                    List室名一覧.Height = main_bord.Top + main_bord.Height - List室名一覧.Top
+                End If
+                main_bord.Visible = True
+                ioj = False
+                iqd = False
+                GamenSaihyoji()
+                GroupBox1.Visible = True
+                Me.GroupBox2.Visible = True
+                System.Windows.Forms.Cursor.Current = Cursors.Default
+                main_bord.Focus()
+                Select Case mh.PointStyle
+                    Case 3
+                        If RadioButton２分割.Checked = True Then
+                            ToolStripStatusLabel4.Text = mxp()
+                        ElseIf RadioButton３分割.Checked = True Then
+                            ToolStripStatusLabel4.Text = pis()
+                        ElseIf RadioButton４分割.Checked = True Then
+                            ToolStripStatusLabel4.Text = pit()
+                        ElseIf RadioButton６分割.Checked = True Then
+                            ToolStripStatusLabel4.Text = piu()
+                        End If
+                    Case 0
+                        ToolStripStatusLabel4.Text = piv()
+                    Case 1
+                        ToolStripStatusLabel4.Text = piw()
+                    Case 2
+                        ToolStripStatusLabel4.Text = pix()
+                    Case 5
+                        ToolStripStatusLabel4.Text = piy()
+                    Case 6
+                        ToolStripStatusLabel4.Text = piz()
+                    Case 4
+                        ToolStripStatusLabel4.Text = pja()
+                End Select
+                If ikn <> "" Then
+                    ToolStripStatusLabel1.Text = ikn
+                    ToolStripStatusLabel2.Text = iko
+                    ToolStripStatusLabel3.Text = ikp
+                    ikn = ""
+                    iko = ""
+                    ikp = ""
+                End If
+                If mh.WorkSentakuSyile = 5 Then
+                    RadioButtonＹ方向.Checked = True
+                    RadioButtonＸ方向.Checked = True
+                End If
+                If mh.WorkSentakuSyile = 1 Then
+                    If mh.TutiKABEBairituChk = False Then
+                        If RadioButton壁10.Checked Or RadioButton壁15.Checked Or RadioButton壁20.Checked Or RadioButton壁25.Checked Or RadioButton壁30.Checked Or RadioButton壁35.Checked Or RadioButton壁40.Checked Or RadioButton壁45.Checked Or RadioButton壁50.Checked Then
+                            特殊壁有無 = 0
+                            ' Twenty wall-element rows, 0 to 19, match the twenty special-wall
+                            ' buttons A to T. Any positive column 6 value shows all twenty buttons
+                            ' and widens the group from 55 to 100.
+                            For index = 0 To 19
+                                If Val(mh.KabeYoso(index, 6)) > 0 Then
+                                    特殊壁有無 = 1
+                                End If
+                            Next
+                            If 特殊壁有無 = 0 Then
+                                Me.GroupBox2.Width = 55
+                                RadioButton特殊A.Visible = False
+                                RadioButton特殊B.Visible = False
+                                RadioButton特殊C.Visible = False
+                                RadioButton特殊D.Visible = False
+                                RadioButton特殊E.Visible = False
+                                RadioButton特殊F.Visible = False
+                                RadioButton特殊G.Visible = False
+                                RadioButton特殊H.Visible = False
+                                RadioButton特殊I.Visible = False
+                                RadioButton特殊J.Visible = False
+                                RadioButton特殊K.Visible = False
+                                RadioButton特殊L.Visible = False
+                                RadioButton特殊M.Visible = False
+                                RadioButton特殊N.Visible = False
+                                RadioButton特殊O.Visible = False
+                                RadioButton特殊P.Visible = False
+                                RadioButton特殊Q.Visible = False
+                                RadioButton特殊R.Visible = False
+                                RadioButton特殊S.Visible = False
+                                RadioButton特殊T.Visible = False
+                            Else
+                                Me.GroupBox2.Width = 100
+                                RadioButton特殊A.Visible = True
+                                RadioButton特殊B.Visible = True
+                                RadioButton特殊C.Visible = True
+                                RadioButton特殊D.Visible = True
+                                RadioButton特殊E.Visible = True
+                                RadioButton特殊F.Visible = True
+                                RadioButton特殊G.Visible = True
+                                RadioButton特殊H.Visible = True
+                                RadioButton特殊I.Visible = True
+                                RadioButton特殊J.Visible = True
+                                RadioButton特殊K.Visible = True
+                                RadioButton特殊L.Visible = True
+                                RadioButton特殊M.Visible = True
+                                RadioButton特殊N.Visible = True
+                                RadioButton特殊O.Visible = True
+                                RadioButton特殊P.Visible = True
+                                RadioButton特殊Q.Visible = True
+                                RadioButton特殊R.Visible = True
+                                RadioButton特殊S.Visible = True
+                                RadioButton特殊T.Visible = True
+                            End If
+                            If Radio軸組工法.Checked = True Then
+                                Group壁仕様.Visible = True
+                            End If
+                            If Button接合金物一覧.Visible = True Then
+                                ' The wall spec group goes below GroupBox2 with a 5-pixel gap when
+                                ' it fits above the joint button, or above the drawing bottom if
+                                ' that button is hidden. Otherwise it goes to the right of
+                                ' GroupBox2.
+                                If Me.GroupBox2.Top + Me.GroupBox2.Height + 5 + Group壁仕様.Height <= Button接合金物一覧.Top - 5 Then
+                                    Group壁仕様.Left = Me.GroupBox2.Left
+                                    Group壁仕様.Top = Me.GroupBox2.Top + Me.GroupBox2.Height + 5
+                                Else
+                                    Group壁仕様.Left = Me.GroupBox2.Left + Me.GroupBox2.Width
+                                    Group壁仕様.Top = Me.GroupBox2.Top
+                                End If
+                            ElseIf Me.GroupBox2.Top + Me.GroupBox2.Height + 5 + Group壁仕様.Height <= main_bord.Top + main_bord.Height Then
+                                Group壁仕様.Left = Me.GroupBox2.Left
+                                Group壁仕様.Top = Me.GroupBox2.Top + Me.GroupBox2.Height + 5
+                            Else
+                                Group壁仕様.Left = Me.GroupBox2.Left + Me.GroupBox2.Width
+                                Group壁仕様.Top = Me.GroupBox2.Top
+                            End If
+                        End If
+                        ' The wall style range picks which spec list routine fills the side list.
+                        ' Style 34 empties and hides the list.
+                        If mh.WorkStyle >= 8 And mh.WorkStyle <= 17 Then
+                            If mh.KabeNyuryokujiSiyouChk = True Then
+                                If Radio軸組工法.Checked = True Then
+                                    Call tfi()
+                                Else
+                                    Call tfj()
+                                End If
+                            End If
+                        ElseIf mh.WorkStyle = 34 Then
+                            ListBox8.Items.Clear()
+                            ListBox8.Visible = False
+                        ElseIf mh.WorkStyle >= 25 And mh.WorkStyle <= 30 Or mh.WorkStyle = 78 Then
+                            Call tfl()
+                        ElseIf mh.WorkStyle >= 40 And mh.WorkStyle <= 59 Then
+                            Call tfk()
+                        End If
+                    End If
+                ElseIf mh.WorkSentakuSyile = 9 Then
+                    If RadioButton準壁1.Checked Or RadioButton準壁2.Checked Or RadioButton準壁3.Checked Or RadioButton準壁4.Checked Or RadioButton準壁5.Checked Or RadioButton準壁6.Checked Then
+                        Group壁種類.Visible = True
+                    End If
+                End If
+                If mh.WorkSentakuSyile = 1 Then
+                    筋かい方向表示ToolStripMenuItem.Enabled = True
+                    仕様番号表示ToolStripMenuItem.Enabled = True
+                    耐力壁仕様一覧ToolStripMenuItem.Enabled = True
+                Else
+                    筋かい方向表示ToolStripMenuItem.Enabled = False
+                    仕様番号表示ToolStripMenuItem.Enabled = False
+                    耐力壁仕様一覧ToolStripMenuItem.Enabled = False
+                    If mh.WorkStyle = 19 Then
+                        Panel属性移動.Visible = True
+                    End If
+                End If
+            Case 20 To 22
+                '軸組表の共通表示処理
+                If mh.Sankozu = 100 And mh.SankoFormChk = True Then
+                    SankozuSansyo.Close()
+                End If
+                iro = False
+                mh.WorkLineCount = mh.LineCount
+                Call tnl()
+                Panel筋かい表.Visible = False
+                Panel計測.Visible = False
+                Panel属性移動.Visible = False
+                直下壁柱ToolStripMenuItem.Checked = False
+                Panel梁種類.Visible = False
+                Panel分割梁編集.Visible = False
+                ListBox8.Visible = False
+                ' ils keeps snap text label 4, which is blanked below while a table is shown.
+                ils = ToolStripStatusLabel4.Text
+                ' Save the status texts only when nothing is saved yet. Entering a table
+                ' overwrites all four labels further down, so moving from one table to another
+                ' would otherwise save the table texts in place of the floor-plan texts.
+                If ikn = "" Then
+                    ikn = ToolStripStatusLabel1.Text
+                    iko = ToolStripStatusLabel2.Text
+                    ikp = ToolStripStatusLabel3.Text
+                End If
+                If (mh.WorkStyle = 4 Or mh.WorkStyle = 5) And ToolStripStatusLabel1.Text = pho() Then
+                    Call tep()
+                    Panel属性移動.Visible = False
+                End If
+                Group壁仕様.Visible = False
+                ' The toolbar stays disabled while the tables are prepared and is enabled again
+                ' after tee.
+                Me.ToolStrip1.Enabled = False
+                前に戻すToolStripMenuItem.Enabled = False
+                前に戻す２ToolStripMenuItem.Enabled = False
+                前に戻す３ToolStripMenuItem.Enabled = False
+                バックＤＡＴＡ読込ToolStripMenuItem.Enabled = False
+                ' Relayout is done only while ipu is False. The progress panel is centred with a
+                ' 3-pixel left shift. For example, a width of 1200 and a panel width of 400 give a
+                ' left of 397.
+                If ipu = False Then
+                    GamenSaihyoji()
+                    Panel進捗.Left = Int((Me.Width - Panel進捗.Width) / 2 - 3)
+                    Panel進捗.Top = Int((Me.Height - Panel進捗.Height) / 2)
+                    Panel筋かい表.Left = sub_bord.Left + sub_bord.Width - Panel筋かい表.Width
+                    Panel筋かい表.Top = sub_bord.Top
+                End If
+                Application.DoEvents()
+                Panel入力状態.Enabled = False
+                Panel上下階枠.Enabled = False
+                Panelグリッド分割.Enabled = False
+                Application.DoEvents()
+                GroupBox1.Visible = False
+                Me.GroupBox2.Visible = False
+                Group特壁倍率.Visible = False
+                Group特筋かい.Visible = False
+                Group原点.Visible = False
+                List室名一覧.Visible = False
+                Panel座標面積.Visible = False
+                ToolStrip計算結果.Enabled = False
+                ShigutiSubBord.Top = 0
+                ShigutiSubBord.Left = 0
+                ' The joint list button is shown on the tables only for one- and two-storey
+                ' buildings.
+                If mh.Kaidate < 2 Then
+                    Button接合金物一覧.Visible = True
+                End If
+                GroupBox3.Visible = True
+                Me.TabControl1.Visible = False
+                StatusStrip1.Visible = True
+                ' These labels hold the texts that the overview compares against piq() to decide
+                ' whether the saved floor-plan texts are kept.
+                ToolStripStatusLabel1.Text = pjm()
+                ToolStripStatusLabel2.Text = piq()
+                ToolStripStatusLabel3.Text = ""
+                ToolStripStatusLabel4.Text = ""
+                ＤＸＦ出力ToolStripMenuItem.Enabled = False
+                倒壊解析用ToolStripMenuItem.Enabled = False
+                壁重複整理ToolStripMenuItem.Enabled = False
+                部屋整理ToolStripMenuItem.Enabled = False
+                読込バックデータ保存ToolStripMenuItem.Enabled = False
+                読込バックデータ破棄ToolStripMenuItem.Enabled = False
+                接合金物再計算ToolStripMenuItem.Enabled = False
+                編集ToolStripMenuItem.Enabled = False
+                通り芯編集ToolStripMenuItem.Enabled = False
+                表示ToolStripMenuItem.Enabled = False
+                ToolStrip拡大２.Enabled = False
+                ToolStrip計算結果.Enabled = False
+                ToolStrip保存.Enabled = False
+                上書き保存ToolStripMenuItem.Enabled = False
+                名前を付けて保存ToolStripMenuItem.Enabled = False
+                Panel筋かい表.Left = sub_bord.Left + sub_bord.Width - Panel筋かい表.Width
+                Panel筋かい表.Top = sub_bord.Top
+                Call tcx()
+                Call tll()
+                Call tcr()
+                Call tee()
+                Me.ToolStrip1.Enabled = True
+                Call tic()
+                Call tej()
+                ' Only the X and Y tables build the brace table and enable its sub-panel button.
+                ' The diagonal table leaves that button disabled.
+                If mh.JikuHyoji = 1 Or mh.JikuHyoji = 2 Then
+                    Call ten()
+                    Call tem()
+                    If サブパネルToolStripMenuItem.Checked = True Then
+                        Panel筋かい表.Visible = True
+                    End If
+                    サブパネルButton.Enabled = True
+                End If
+                ' Tables draw on sub_bord. The main drawing is hidden until a floor plan is
+                ' entered again.
+                main_bord.Visible = False
+                sub_bord.Visible = True
+                ShigutiMainBord.Visible = True
+                sub_bord.Focus()
+                System.Windows.Forms.Cursor.Current = Cursors.Default
+                ShigutiSubBord.Select()
+                ' Scroll back to the origin so that a new table starts at its top left corner.
+                ShigutiMainBord.AutoScrollPosition = New Point(0, 0)
+                ShigutiSubBord.Location = New Point(0, 0)
+                If mh.WorkSentakuSyile = 13 Then
+                    Group小屋太陽Ｐ.Visible = False
+                End If
+        End Select
+    End Sub
+
+End Class

@@ -1,0 +1,49 @@
+Partial Class maincad
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Text内壁仕上重量22 As System.Windows.Forms.TextBox
+    Friend WithEvents Label110 As System.Windows.Forms.Label
+    Friend WithEvents Text内壁仕上重量21 As System.Windows.Forms.TextBox
+    Friend WithEvents Text内壁開口率2 As System.Windows.Forms.TextBox
+    Friend WithEvents Text内壁長2 As System.Windows.Forms.TextBox
+    Friend WithEvents Button内壁重量計算2 As System.Windows.Forms.Button
+    Friend WithEvents Button内壁面積計算2 As System.Windows.Forms.Button
+    Friend WithEvents Text内壁重量2 As System.Windows.Forms.TextBox
+    Friend WithEvents Text内壁面積2 As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox31 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio内壁仕上22 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio内壁仕上21 As System.Windows.Forms.RadioButton
+    Friend WithEvents Label89 As System.Windows.Forms.Label
+    Friend WithEvents Label111 As System.Windows.Forms.Label
+    Friend WithEvents Group外壁重量2 As System.Windows.Forms.GroupBox
+    Friend WithEvents Button外壁長計算2 As System.Windows.Forms.Button
+    Friend WithEvents Text外壁採用重量2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label115 As System.Windows.Forms.Label
+    Friend WithEvents Label116 As System.Windows.Forms.Label
+    Friend WithEvents Label118 As System.Windows.Forms.Label
+    Friend WithEvents Label121 As System.Windows.Forms.Label
+    Friend WithEvents Label122 As System.Windows.Forms.Label
+    Friend WithEvents Text外壁仕上重量23 As System.Windows.Forms.TextBox
+    Friend WithEvents Text外壁仕上重量22 As System.Windows.Forms.TextBox
+    Friend WithEvents Label123 As System.Windows.Forms.Label
+    Friend WithEvents Text外壁仕上重量21 As System.Windows.Forms.TextBox
+    Friend WithEvents Text外壁開口率2 As System.Windows.Forms.TextBox
+    Friend WithEvents Text外壁長2 As System.Windows.Forms.TextBox
+    Friend WithEvents Button外壁重量計算2 As System.Windows.Forms.Button
+    Friend WithEvents Button外壁面積計算2 As System.Windows.Forms.Button
+    Friend WithEvents Text外壁重量2 As System.Windows.Forms.TextBox
+    Friend WithEvents Text外壁面積2 As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox32 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio外壁仕上23 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio外壁仕上22 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio外壁仕上21 As System.Windows.Forms.RadioButton
+    Friend WithEvents Label124 As System.Windows.Forms.Label
+    Friend WithEvents Label125 As System.Windows.Forms.Label
+    Friend WithEvents Groupバルコニー重量1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label163 As System.Windows.Forms.Label
+    Friend WithEvents Textバル採用重量1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label216 As System.Windows.Forms.Label
+    Friend WithEvents Label217 As System.Windows.Forms.Label
+    Friend WithEvents Textバル積載1 As System.Windows.Forms.TextBox
+    Friend WithEvents Textバル荷重1 As System.Windows.Forms.TextBox
+End Class

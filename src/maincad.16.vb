@@ -1,0 +1,62 @@
+Partial Public Class maincad
+    Inherits Form
+
+    Dim inu As Point
+    Dim inv As Integer
+    Dim inw As Integer
+    Dim inx As Integer
+    Dim ipu As Boolean
+
+    Private Sub maincad_SplitMouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove, Text壁仕倍率１.KeyDown, Text壁仕要素１.KeyPress
+
+        If mh.JikuHyoji = 0 Or mh.JikuHyoji = 4 Or ritumen_bord.Visible Then Exit Sub
+
+
+        If ins = False Then
+            ' The split cursor shows only in the gap between sub_bord's bottom and
+            ' ShigutiMainBord's top, within sub_bord's width.
+            If e.X > sub_bord.Left And e.X < sub_bord.Left + sub_bord.Width And e.Y > sub_bord.Top + sub_bord.Height And e.Y < ShigutiMainBord.Top Then
+                Cursor.Current = Cursors.HSplit
+            Else
+                Cursor.Current = Cursors.Default
+            End If
+
+        ElseIf ins = True Then
+
+            ' Moves without the left button held do not resize.
+            If (MouseButtons And Windows.Forms.MouseButtons.Left) <> Windows.Forms.MouseButtons.Left Then Exit Sub
+
+            ' Sizes are offset from drag-start values, so the lower panel's bottom stays put:
+            ' dragging 20 px down adds 20 to sub_bord's height and the lower top, and takes 20 off
+            ' the lower height.
+            sub_bord.Height = inv + e.Y - inu.Y
+            ShigutiMainBord.Top = inw + e.Y - inu.Y
+            ShigutiMainBord.Height = inx - e.Y + inu.Y
+
+        End If
+
+
+    End Sub
+
+
+    Private Sub maincad_SplitMouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp, Text壁仕倍率２.KeyDown, Text壁仕倍率１.KeyPress
+
+        If mh.JikuHyoji = 0 Or mh.JikuHyoji = 4 Or ritumen_bord.Visible Then Exit Sub
+
+
+        If e.Button = Windows.Forms.MouseButtons.Left Then
+
+            ins = False
+            Cursor.Current = Cursors.Default
+
+        End If
+
+        If mh.JikuHyoji = 0 Or mh.JikuHyoji = 4 Then Exit Sub
+
+        tcr()
+
+        ipu = True
+
+    End Sub
+
+End Class

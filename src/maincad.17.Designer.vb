@@ -1,0 +1,51 @@
+Partial Class maincad
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Buttonバル床重量計算1 As System.Windows.Forms.Button
+    Friend WithEvents Buttonバル床面積計算1 As System.Windows.Forms.Button
+    Friend WithEvents Textバル重量1 As System.Windows.Forms.TextBox
+    Friend WithEvents Textバル面積1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label223 As System.Windows.Forms.Label
+    Friend WithEvents Label224 As System.Windows.Forms.Label
+    Friend WithEvents Group床重量1 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox59 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio床仕上12 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio床仕上11 As System.Windows.Forms.RadioButton
+    Friend WithEvents Label227 As System.Windows.Forms.Label
+    Friend WithEvents Label228 As System.Windows.Forms.Label
+    Friend WithEvents Label229 As System.Windows.Forms.Label
+    Friend WithEvents Label230 As System.Windows.Forms.Label
+    Friend WithEvents Text床仕上重量13 As System.Windows.Forms.TextBox
+    Friend WithEvents Text床仕上重量12 As System.Windows.Forms.TextBox
+    Friend WithEvents Text床仕上重量11 As System.Windows.Forms.TextBox
+    Friend WithEvents Label231 As System.Windows.Forms.Label
+    Friend WithEvents Text床採用重量1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label232 As System.Windows.Forms.Label
+    Friend WithEvents Text床積載荷重1 As System.Windows.Forms.TextBox
+    Friend WithEvents Button床重量計算1 As System.Windows.Forms.Button
+    Friend WithEvents Button床面積計算1 As System.Windows.Forms.Button
+    Friend WithEvents Text床重量1 As System.Windows.Forms.TextBox
+    Friend WithEvents Text床面積1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label234 As System.Windows.Forms.Label
+    Friend WithEvents Label235 As System.Windows.Forms.Label
+    Friend WithEvents Group内壁重量1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Button内壁長計算1 As System.Windows.Forms.Button
+    Friend WithEvents Text内壁採用重量1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label236 As System.Windows.Forms.Label
+    Friend WithEvents Label237 As System.Windows.Forms.Label
+    Friend WithEvents Label238 As System.Windows.Forms.Label
+    Friend WithEvents Label239 As System.Windows.Forms.Label
+    Friend WithEvents Label240 As System.Windows.Forms.Label
+    Friend WithEvents Text内壁仕上重量13 As System.Windows.Forms.TextBox
+    Friend WithEvents Text内壁仕上重量12 As System.Windows.Forms.TextBox
+    Friend WithEvents Label241 As System.Windows.Forms.Label
+    Friend WithEvents Text内壁仕上重量11 As System.Windows.Forms.TextBox
+    Friend WithEvents Text内壁開口率1 As System.Windows.Forms.TextBox
+    Friend WithEvents Text内壁長1 As System.Windows.Forms.TextBox
+    Friend WithEvents Button内壁重量計算1 As System.Windows.Forms.Button
+    Friend WithEvents Button内壁面積計算1 As System.Windows.Forms.Button
+    Friend WithEvents Text内壁重量1 As System.Windows.Forms.TextBox
+    Friend WithEvents Text内壁面積1 As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox60 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio内壁仕上12 As System.Windows.Forms.RadioButton
+End Class

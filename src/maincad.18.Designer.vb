@@ -1,0 +1,54 @@
+Partial Class maincad
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Radio内壁仕上11 As System.Windows.Forms.RadioButton
+    Friend WithEvents Label243 As System.Windows.Forms.Label
+    Friend WithEvents Label246 As System.Windows.Forms.Label
+    Friend WithEvents Group外壁重量1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Button外壁長計算1 As System.Windows.Forms.Button
+    Friend WithEvents Text外壁採用重量1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label247 As System.Windows.Forms.Label
+    Friend WithEvents Label260 As System.Windows.Forms.Label
+    Friend WithEvents Label261 As System.Windows.Forms.Label
+    Friend WithEvents Label262 As System.Windows.Forms.Label
+    Friend WithEvents Label263 As System.Windows.Forms.Label
+    Friend WithEvents Text外壁仕上重量13 As System.Windows.Forms.TextBox
+    Friend WithEvents Text外壁仕上重量12 As System.Windows.Forms.TextBox
+    Friend WithEvents Label264 As System.Windows.Forms.Label
+    Friend WithEvents Text外壁仕上重量11 As System.Windows.Forms.TextBox
+    Friend WithEvents Text外壁開口率1 As System.Windows.Forms.TextBox
+    Friend WithEvents Text外壁長1 As System.Windows.Forms.TextBox
+    Friend WithEvents Button外壁重量計算1 As System.Windows.Forms.Button
+    Friend WithEvents Button外壁面積計算1 As System.Windows.Forms.Button
+    Friend WithEvents Text外壁重量1 As System.Windows.Forms.TextBox
+    Friend WithEvents Text外壁面積1 As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox61 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio外壁仕上13 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio外壁仕上12 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio外壁仕上11 As System.Windows.Forms.RadioButton
+    Friend WithEvents Label265 As System.Windows.Forms.Label
+    Friend WithEvents Label266 As System.Windows.Forms.Label
+    Friend WithEvents Groupベタ基礎概算必要地耐力 As System.Windows.Forms.GroupBox
+    Friend WithEvents Group布基礎概算 As System.Windows.Forms.GroupBox
+    Friend WithEvents Text布必要地耐力その他 As System.Windows.Forms.TextBox
+    Friend WithEvents Label283 As System.Windows.Forms.Label
+    Friend WithEvents Text布必要地耐力平家 As System.Windows.Forms.TextBox
+    Friend WithEvents Text布地耐力その他長 As System.Windows.Forms.TextBox
+    Friend WithEvents Label284 As System.Windows.Forms.Label
+    Friend WithEvents Text布地耐力平家長 As System.Windows.Forms.TextBox
+    Friend WithEvents Label285 As System.Windows.Forms.Label
+    Friend WithEvents Text布地耐力その他重 As System.Windows.Forms.TextBox
+    Friend WithEvents Label286 As System.Windows.Forms.Label
+    Friend WithEvents Text布地耐力平家重 As System.Windows.Forms.TextBox
+    Friend WithEvents Check布基礎概算 As System.Windows.Forms.CheckBox
+    Friend WithEvents Button布地耐力算定 As System.Windows.Forms.Button
+    Friend WithEvents Text布地耐力その他均 As System.Windows.Forms.TextBox
+    Friend WithEvents Label287 As System.Windows.Forms.Label
+    Friend WithEvents Label288 As System.Windows.Forms.Label
+    Friend WithEvents Text布地耐力平家均 As System.Windows.Forms.TextBox
+    Friend WithEvents Groupベタ基礎概算 As System.Windows.Forms.GroupBox
+    Friend WithEvents Button地耐力算定 As System.Windows.Forms.Button
+    Friend WithEvents Text地耐力その他 As System.Windows.Forms.TextBox
+    Friend WithEvents Label289 As System.Windows.Forms.Label
+    Friend WithEvents Label290 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,654 @@
+Partial Public Class maincad
+    Inherits System.Windows.Forms.Form
+
+#Region "変数"
+    Dim PrintPageCount As Integer
+    Dim FlgExe As Integer
+    Dim FlgPRev As Boolean
+    Dim FlgPrintingここから印刷 As Integer '###_20131023
+
+#End Region
+
+#Region "プレビュー"
+    ''' <summary>
+    ''' This also handles KeyPress on Text柱負担１階壁量, so any key typed in that box restores the menus
+    ''' the same way the 戻る button does.
+    ''' </summary>
+    Private Sub プレビュー12(sender As System.Object, e As System.EventArgs) Handles Button戻る.Click, Text柱負担１階壁量.KeyPress
+        Dim STR1 As String = ""
+        'Mainメニューを復活
+        Panel印刷.Visible = False
+        ファイルToolStripMenuItem.Enabled = True
+        ' Items are only switched on here. When the condition fails, the item keeps whatever state
+        ' it already had.
+        If ma.mh.KOJIFOLDACount > 0 Then
+            読込履歴ToolStripMenuItem.Enabled = True
+        End If
+        'バー類戻す----------------------
+        印刷ToolStripMenuItem.Enabled = True
+        ' The ベタ基礎 menu comes back only for JikuHyoji 4 with KeisanHoho 11. Otherwise it is left
+        ' as it was.
+        If ma.mh.JikuHyoji = 4 And ma.mh.KeisanHoho = 11 Then
+            ベタ基礎ToolStripMenuItem.Enabled = True    '###2020
+        End If
+        環境設定ToolStripMenuItem.Enabled = True '###2020
+        ヘルプToolStripMenuItem.Enabled = True
+        TabControl1.Enabled = True
+        ToolStrip1.Enabled = True
+        Panel詳細建物重量.Select()
+
+        FlgPRev = False
+        ' Resets the print-range choice to single-page printing.
+        Radio単頁印刷.Checked = True
+
+    End Sub
+#End Region
+
+    <System.Runtime.InteropServices.DllImport("User32.dll", EntryPoint:="MessageBoxTimeout", CharSet:=System.Runtime.InteropServices.CharSet.Auto)> _
+    Private Shared Function MessageBoxTimeout(ByVal p0 As IntPtr, ByVal p1 As String, ByVal p2 As String, ByVal p3 As Integer, ByVal p4 As Integer, ByVal p5 As Integer) As MsgBoxResult
+    End Function
+
+    ''' <summary>
+    ''' PrintPage runs once per page, so progress is kept in form fields between calls. FlgExe holds
+    ''' the section and FlgPrintingここから印刷 the sheet within it. A job starts at FlgExe 0, and every
+    ''' finishing branch sets FlgExe to 100 and PrintPageCount to 0.
+    ''' </summary>
+    Private Sub PrintDocument1_PrintPage(sender As System.Object, e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
+
+        Dim ita, ita1_0 As Integer
+        Dim setup As ToolStrip = TryCast(PrintPreviewDialog1.Controls(ma.ml.obb), ToolStrip)
+
+        ' TryCast yields Nothing when the control at that index is not a ToolStrip, so every use
+        ' below is guarded. The same item is disabled again at each page.
+        If Not setup Is Nothing Then
+            'ツールバー    
+            setup.Items(ma.ml.obc).Enabled = False
+        End If
+        ' With none of the four checkboxes on, nothing is drawn and HasMorePages keeps its default
+        ' False. The job ends after one empty page, and FlgExe is left as it was.
+        If Checkベタ基礎表紙.Checked = False And Checkベタ基礎面積.Checked = False And Checkベタ基礎長さ.Checked = False And Checkベタ基礎建物重量.Checked = False Then
+            Exit Sub
+        End If
+        ' Each pass draws at most one page. A section whose checkbox is off only advances FlgExe
+        ' and loops, so the next section is drawn in this same call and no blank page is left.
+        ' Every drawn page leaves either by Exit Sub with HasMorePages True, which brings the next
+        ' PrintPage call, or by Exit While with HasMorePages False, which ends the job.
+        While (1)
+
+
+            tca()
+            ' Only Kaidate 0 and 1 are handled. Any other value leaves the loop with nothing
+            ' drawn, which ends the job.
+            If ma.mh.Kaidate = 0 Then
+                ' With every checkbox on, the ベタ基礎 pages are the cover, two area sheets, one
+                ' length sheet and the ground-bearing page, 5 pages in all. Any other combination
+                ' of KeisanHoho and 建物重量選択Chk takes the 布基礎 pages below.
+                If ma.mh.KeisanHoho = 11 And ma.mh.建物重量選択Chk = True Then
+                    'ベタ基礎	
+
+                    Select Case FlgExe
+                        Case 0
+                            If Not setup Is Nothing Then
+                                'ツールバー    
+                                setup.Items(ma.ml.obc).Enabled = False
+                            End If
+                            If Checkベタ基礎表紙.Checked = True Then
+
+                                表紙作成(e.Graphics)
+                                ' The cover ends the job unless a later section is checked.
+                                If Checkベタ基礎面積.Checked = True Or Checkベタ基礎長さ.Checked = True Or Checkベタ基礎建物重量.Checked = True Then
+                                    FlgExe = FlgExe + 1
+                                    e.HasMorePages = True
+                                    Exit Sub
+                                Else
+                                    e.HasMorePages = False
+                                    FlgExe = 100
+                                    PrintPageCount = 0
+                                    Exit While
+
+                                End If
+
+                            Else
+                                FlgExe = FlgExe + 1
+                            End If
+
+                        Case 1
+
+                            If Not setup Is Nothing Then
+                                'ツールバー    
+                                setup.Items(ma.ml.obc).Enabled = False
+                            End If
+
+                            If Checkベタ基礎面積.Checked = True Then
+                                ' Two sheets here, stepping the flag 1 to 4 and back to 1. An
+                                ' entry value other than 1 or 4 draws nothing, and the test below
+                                ' then ends the job.
+                                If FlgPrintingここから印刷 = 1 Then  '###_20131023
+                                    Call ヘッダー01作図(e.Graphics)
+                                    Call 平面図凡例作図(e.Graphics)
+                                    Call グリッド作図(e.Graphics)
+                                    Call 一般床作図(e.Graphics)
+                                    FlgPrintingここから印刷 = 4 '###_20131023
+                                    e.HasMorePages = True
+                                    Exit Sub   '  引き続き 次のイベントを発生
+
+                                ElseIf FlgPrintingここから印刷 = 4 Then    '###_20131023
+                                    Call ヘッダー01作図(e.Graphics)
+                                    Call 平面図凡例作図(e.Graphics)
+                                    Call グリッド作図(e.Graphics)
+                                    Call 一般床作図(e.Graphics)
+                                    FlgPrintingここから印刷 = 1 '###
+                                End If
+                                ' This passes only once the flag is back at 1, that is after the
+                                ' last sheet of this section. Only then does it move on to the
+                                ' next section.
+                                If FlgPrintingここから印刷 = 1 And (Checkベタ基礎長さ.Checked = True Or Checkベタ基礎建物重量.Checked = True) Then '###_20131023
+                                    '次に続くものがある場合
+                                    FlgExe = FlgExe + 1
+                                    e.HasMorePages = True
+                                    Exit Sub
+                                Else
+                                    e.HasMorePages = False
+                                    FlgExe = 100
+                                    PrintPageCount = 0
+                                    Exit While
+                                End If
+                            Else
+                                FlgExe = FlgExe + 1
+                            End If
+
+
+
+                        Case 2
+
+
+                            If Not setup Is Nothing Then
+                                'ツールバー    
+                                setup.Items(ma.ml.obc).Enabled = False
+                            End If
+
+                            If Checkベタ基礎長さ.Checked = True Then
+                                Call ヘッダー01作図(e.Graphics)
+                                Call 平面図凡例作図(e.Graphics)
+                                Call グリッド作図(e.Graphics)
+                                Call 一般床作図(e.Graphics)
+
+                                If Checkベタ基礎建物重量.Checked = True Then
+                                    FlgPrintingここから印刷 = 1 '###_20131023
+                                    FlgExe = FlgExe + 1
+                                    e.HasMorePages = True
+                                    Exit Sub
+                                Else
+                                    FlgPrintingここから印刷 = 1 '###_20131023
+                                    e.HasMorePages = False
+                                    FlgExe = 100
+                                    PrintPageCount = 0
+                                    Exit While
+                                End If
+                            Else
+                                FlgExe = FlgExe + 1
+                            End If
+
+                        Case 3
+                            tet()
+                            If Checkベタ基礎建物重量.Checked = True Then
+                                Call プリンタベタ基礎地耐力出力(e.Graphics)
+                                e.HasMorePages = False
+                                FlgExe = 100
+                                PrintPageCount = 0
+                                Exit While
+                            Else
+                                FlgPrintingここから印刷 = 1 '###_20131023
+                                e.HasMorePages = False
+                                FlgExe = 100
+                                PrintPageCount = 0
+                                Exit While
+                            End If
+
+                    End Select
+
+
+                    '布基礎	
+                Else
+
+                    Select Case FlgExe
+
+                        Case 0
+                            If Not setup Is Nothing Then
+                                'ツールバー    
+                                setup.Items(ma.ml.obc).Enabled = False
+                            End If
+                            If Checkベタ基礎表紙.Checked = True Then
+
+                                Call 表紙作成(e.Graphics)
+                                ' Checkベタ基礎面積 plays no part in this path. Case 0 jumps straight to
+                                ' 2 or 3, and case 1 is empty.
+                                If Checkベタ基礎長さ.Checked = True Or Checkベタ基礎建物重量.Checked = True Then
+                                    ita1_0 = 0
+                                    ' The length sheet is printed only if some row of KabetyoData
+                                    ' has 1 in column 0. With KabetyoCount 0 the loop does not run
+                                    ' and FlgExe goes to 3.
+                                    For ita = 0 To ma.mh.KabetyoCount - 1
+                                        If ma.mh.KabetyoData(ita, 0) = 1 Then
+                                            ita1_0 = 1
+                                            Exit For
+                                        End If
+                                    Next
+                                    If ita1_0 = 1 Then
+
+                                        FlgExe = 2
+                                    Else
+                                        FlgExe = 3
+                                    End If
+
+
+                                    e.HasMorePages = True
+                                    Exit Sub
+                                Else
+                                    e.HasMorePages = False
+                                    FlgExe = 100
+                                    PrintPageCount = 0
+                                    Exit While
+
+                                End If
+
+                            Else
+                                ita1_0 = 0
+
+                                ' Same scan as above when no cover is printed. Nothing is drawn,
+                                ' so the loop goes on to case 2 or 3 in this same call.
+                                For ita = 0 To ma.mh.KabetyoCount - 1
+                                    If ma.mh.KabetyoData(ita, 0) = 1 Then
+                                        ita1_0 = 1
+                                        Exit For
+                                    End If
+                                Next
+                                If ita1_0 = 1 Then
+
+                                    FlgExe = 2
+                                Else
+                                    FlgExe = 3
+                                End If
+
+                            End If
+                        Case 1
+
+
+                        Case 2
+
+                            If Not setup Is Nothing Then
+                                'ツールバー    
+                                setup.Items(ma.ml.obc).Enabled = False
+                            End If
+
+                            If Checkベタ基礎長さ.Checked = True Then
+                                Call ヘッダー01作図(e.Graphics)
+                                Call 平面図凡例作図(e.Graphics)
+                                Call グリッド作図(e.Graphics)
+                                Call 一般床作図(e.Graphics)
+
+                                If Checkベタ基礎建物重量.Checked = True Then
+                                    FlgPrintingここから印刷 = 1 '###_20131023
+                                    FlgExe = FlgExe + 1
+                                    e.HasMorePages = True
+                                    Exit Sub
+                                Else
+                                    FlgPrintingここから印刷 = 1 '###_20131023
+                                    e.HasMorePages = False
+                                    FlgExe = 100
+                                    PrintPageCount = 0
+                                    Exit While
+                                End If
+                            Else
+                                FlgExe = FlgExe + 1
+                            End If
+
+                        Case 3
+
+                            If Not setup Is Nothing Then
+                                'ツールバー    
+                                setup.Items(ma.ml.obc).Enabled = False
+                            End If
+                            If Checkベタ基礎建物重量.Checked = True Then
+                                Call プリンタ簡易ベタ基礎地耐力出力(e.Graphics)
+
+                                FlgPrintingここから印刷 = 1 '###_20131023
+                                e.HasMorePages = False
+                                FlgExe = 100
+                                PrintPageCount = 0
+                                Exit While
+                            Else
+                                FlgPrintingここから印刷 = 1 '###_20131023
+                                e.HasMorePages = False
+                                FlgExe = 100
+                                PrintPageCount = 0
+                                Exit While
+                            End If
+
+                    End Select
+                End If
+            ElseIf ma.mh.Kaidate = 1 Then
+
+                tca()
+                ' With every checkbox on, this path prints the cover, three area sheets, two
+                ' length sheets and the ground-bearing page. A second ground-bearing page follows
+                ' when Check布基礎概算 is off, for 7 or 8 pages in all.
+                If ma.mh.KeisanHoho = 11 And ma.mh.建物重量選択Chk = True Then
+                    'ベタ基礎	
+
+                    Select Case FlgExe
+                        Case 0
+                            If Not setup Is Nothing Then
+                                'ツールバー    
+                                setup.Items(ma.ml.obc).Enabled = False
+                            End If
+                            If Checkベタ基礎表紙.Checked = True Then
+
+                                表紙作成(e.Graphics)
+                                ' The cover ends the job unless a later section is checked.
+                                If Checkベタ基礎面積.Checked = True Or Checkベタ基礎長さ.Checked = True Or Checkベタ基礎建物重量.Checked = True Then
+                                    FlgExe = FlgExe + 1
+                                    e.HasMorePages = True
+                                    Exit Sub
+                                Else
+                                    e.HasMorePages = False
+                                    FlgExe = 100
+                                    PrintPageCount = 0
+                                    Exit While
+
+                                End If
+
+                            Else
+                                FlgExe = FlgExe + 1
+                            End If
+
+                        Case 1
+
+                            If Not setup Is Nothing Then
+                                'ツールバー    
+                                setup.Items(ma.ml.obc).Enabled = False
+                            End If
+
+                            If Checkベタ基礎面積.Checked = True Then
+                                ' Three sheets here, stepping the flag 1, 2, 4 and back to 1. The
+                                ' four drawing calls are the same on each sheet, and the flag is
+                                ' the only value this routine changes between them. An entry value
+                                ' other than 1, 2 or 4 draws nothing, and the test below then ends
+                                ' the job.
+                                If FlgPrintingここから印刷 = 1 Then  '###_20131023
+                                    Call ヘッダー01作図(e.Graphics)
+                                    Call 平面図凡例作図(e.Graphics)
+                                    Call グリッド作図(e.Graphics)
+                                    Call 一般床作図(e.Graphics)
+                                    FlgPrintingここから印刷 = 2 '###_20131023
+                                    e.HasMorePages = True
+                                    Exit Sub   '  引き続き 次のイベントを発生
+
+                                ElseIf FlgPrintingここから印刷 = 2 Then   '###_20131023
+                                    Call ヘッダー01作図(e.Graphics)
+                                    Call 平面図凡例作図(e.Graphics)
+                                    Call グリッド作図(e.Graphics)
+                                    Call 一般床作図(e.Graphics)
+                                    FlgPrintingここから印刷 = 4 '###_20131023
+                                    e.HasMorePages = True
+                                    Exit Sub   '  引き続き 次のイベントを発生
+
+                                ElseIf FlgPrintingここから印刷 = 4 Then     '###_20131023
+                                    Call ヘッダー01作図(e.Graphics)
+                                    Call 平面図凡例作図(e.Graphics)
+                                    Call グリッド作図(e.Graphics)
+                                    Call 一般床作図(e.Graphics)
+                                    FlgPrintingここから印刷 = 1 '###_20131023
+                                End If
+                                If FlgPrintingここから印刷 = 1 And (Checkベタ基礎長さ.Checked = True Or Checkベタ基礎建物重量.Checked = True) Then '###_20131023
+                                    '次に続くものがある場合
+                                    FlgExe = FlgExe + 1
+                                    e.HasMorePages = True
+                                    Exit Sub
+                                Else
+                                    e.HasMorePages = False
+                                    FlgExe = 100
+                                    PrintPageCount = 0
+                                    Exit While
+                                End If
+                            Else
+                                FlgExe = FlgExe + 1
+                            End If
+
+
+
+                        Case 2
+
+
+                            If Not setup Is Nothing Then
+                                'ツールバー    
+                                setup.Items(ma.ml.obc).Enabled = False
+                            End If
+
+                            If Checkベタ基礎長さ.Checked = True Then
+                                ' Two sheets here, stepping the flag 1 to 2 and back to 1.
+                                If FlgPrintingここから印刷 = 1 Then   '###_20131023
+                                    Call ヘッダー01作図(e.Graphics)
+                                    Call 平面図凡例作図(e.Graphics)
+                                    Call グリッド作図(e.Graphics)
+                                    Call 一般床作図(e.Graphics)
+                                    FlgPrintingここから印刷 = 2 '###_20131023
+                                    e.HasMorePages = True
+                                    Exit Sub
+                                ElseIf FlgPrintingここから印刷 = 2 Then    '###_20131023
+                                    Call ヘッダー01作図(e.Graphics)
+                                    Call 平面図凡例作図(e.Graphics)
+                                    Call グリッド作図(e.Graphics)
+                                    Call 一般床作図(e.Graphics)
+                                    FlgPrintingここから印刷 = 1
+                                End If
+
+                                ' The ground-bearing page follows only after the second length
+                                ' sheet has returned the flag to 1.
+                                If FlgPrintingここから印刷 = 1 And Checkベタ基礎建物重量.Checked = True Then   '###_20131023
+                                    FlgPrintingここから印刷 = 1 '###_20131023
+                                    FlgExe = FlgExe + 1
+                                    e.HasMorePages = True
+                                    Exit Sub
+                                Else
+                                    FlgPrintingここから印刷 = 1 '###_20131023
+                                    e.HasMorePages = False
+                                    FlgExe = 100
+                                    PrintPageCount = 0
+                                    Exit While
+                                End If
+                            Else
+                                FlgExe = FlgExe + 1
+                            End If
+
+                        Case 3
+                            If Not setup Is Nothing Then
+                                'ツールバー    
+                                setup.Items(ma.ml.obc).Enabled = False
+                            End If
+
+                            ' The two-storey ground-bearing page runs teu() first, where the
+                            ' single-storey one runs tet().
+                            teu()
+
+                            If Checkベタ基礎建物重量.Checked = True Then
+                                Call プリンタベタ基礎地耐力出力(e.Graphics)
+                                ' With Check布基礎概算 off, case 5 runs teu() again and prints
+                                ' プリンタベタ基礎地耐力出力 a second time, on its own page.
+                                If Check布基礎概算.Checked = False Then
+                                    FlgExe = 5
+                                    e.HasMorePages = True
+                                    Exit Sub
+
+                                End If
+
+                                e.HasMorePages = False
+                                FlgExe = 100
+                                PrintPageCount = 0
+                                Exit While
+                            Else
+                                e.HasMorePages = False
+                                FlgExe = 100
+                                PrintPageCount = 0
+                                Exit While
+                            End If
+
+                        ' Reached only from case 3 above. Case 4 is never assigned in this
+                        ' routine.
+                        Case 5
+
+                            If Not setup Is Nothing Then
+                                'ツールバー    
+                                setup.Items(ma.ml.obc).Enabled = False
+                            End If
+
+                            teu()
+
+                            Call プリンタベタ基礎地耐力出力(e.Graphics)
+                            e.HasMorePages = False
+                            FlgExe = 100
+                            PrintPageCount = 0
+                            Exit While
+
+
+                        Case 4
+                    End Select
+
+
+                    '布基礎	
+                Else
+
+                    Select Case FlgExe
+
+                        Case 0
+                            If Not setup Is Nothing Then
+                                'ツールバー    
+                                setup.Items(ma.ml.obc).Enabled = False
+                            End If
+                            If Checkベタ基礎表紙.Checked = True Then
+
+                                Call 表紙作成(e.Graphics)
+                                If Checkベタ基礎長さ.Checked = True Or Checkベタ基礎建物重量.Checked = True Then
+                                    ita1_0 = 0
+                                    ' The length sheet is printed only if some row of KabetyoData
+                                    ' has 1 in column 0. With KabetyoCount 0 the loop does not run
+                                    ' and FlgExe goes to 3.
+                                    For ita = 0 To ma.mh.KabetyoCount - 1
+                                        If ma.mh.KabetyoData(ita, 0) = 1 Then
+                                            ita1_0 = 1
+                                            Exit For
+                                        End If
+                                    Next
+                                    If ita1_0 = 1 Then
+
+                                        FlgExe = 2
+                                    Else
+                                        FlgExe = 3
+                                    End If
+
+
+                                    e.HasMorePages = True
+                                    Exit Sub
+                                Else
+                                    e.HasMorePages = False
+                                    FlgExe = 100
+                                    PrintPageCount = 0
+                                    Exit While
+
+                                End If
+
+                            Else
+                                ita1_0 = 0
+
+                                ' Same scan as above when no cover is printed. Nothing is drawn,
+                                ' so the loop goes on to case 2 or 3 in this same call.
+                                For ita = 0 To ma.mh.KabetyoCount - 1
+                                    If ma.mh.KabetyoData(ita, 0) = 1 Then
+                                        ita1_0 = 1
+                                        Exit For
+                                    End If
+                                Next
+                                If ita1_0 = 1 Then
+
+                                    FlgExe = 2
+                                Else
+                                    FlgExe = 3
+                                End If
+
+                            End If
+                        Case 1
+
+
+                        Case 2
+
+                            If Not setup Is Nothing Then
+                                'ツールバー    
+                                setup.Items(ma.ml.obc).Enabled = False
+                            End If
+
+                            If Checkベタ基礎長さ.Checked = True Then
+                                Call ヘッダー01作図(e.Graphics)
+                                Call 平面図凡例作図(e.Graphics)
+                                Call グリッド作図(e.Graphics)
+                                Call 一般床作図(e.Graphics)
+
+                                If Checkベタ基礎建物重量.Checked = True Then
+                                    FlgPrintingここから印刷 = 1 '###_20131023
+                                    FlgExe = FlgExe + 1
+                                    e.HasMorePages = True
+                                    Exit Sub
+                                Else
+                                    FlgPrintingここから印刷 = 1 '###_20131023
+                                    e.HasMorePages = False
+                                    FlgExe = 100
+                                    PrintPageCount = 0
+                                    Exit While
+                                End If
+                            Else
+                                FlgExe = FlgExe + 1
+                            End If
+
+                        Case 3
+
+                            If Not setup Is Nothing Then
+                                'ツールバー    
+                                setup.Items(ma.ml.obc).Enabled = False
+                            End If
+
+                            teu()
+
+                            If Checkベタ基礎建物重量.Checked = True Then
+                                FlgExe = 3
+                                Call プリンタ簡易ベタ基礎地耐力出力(e.Graphics)
+
+                                FlgPrintingここから印刷 = 1 '###_20131023
+                                e.HasMorePages = False
+                                FlgExe = 100
+                                PrintPageCount = 0
+                                Exit While
+                            Else
+                                FlgPrintingここから印刷 = 1 '###_20131023
+                                e.HasMorePages = False
+                                FlgExe = 100
+                                PrintPageCount = 0
+                                Exit While
+                            End If
+
+                    End Select
+
+                End If
+
+
+            Else
+
+                Exit While
+
+            End If
+
+
+        End While
+
+    End Sub
+
+
+End Class

@@ -1,0 +1,315 @@
+Imports Microsoft.VisualBasic.PowerPacks
+Imports System.Math
+Imports System.Drawing.Drawing2D
+Imports System.Drawing.Printing
+Imports System.Runtime.InteropServices
+
+Partial Public Class maincad
+    Inherits System.Windows.Forms.Form
+
+
+    <DllImport("User32.dll", EntryPoint:="MessageBoxTimeout", CharSet:=CharSet.Auto)>
+    Private Shared Function irx(ByVal hWnd As IntPtr, ByVal lpText As String, ByVal lpCaption As String, ByVal uType As Integer, ByVal wLanguageId As Integer, ByVal dwMilliseconds As Integer) As MsgBoxResult
+    End Function
+
+    '//===================================================================
+    Private Sub tjk()
+        Dim i As Integer = 0
+        Dim j As Integer = 0
+        Dim w As Integer = 0
+        Dim p As Integer = 0
+        Dim w4 As Integer = 0
+        Dim c As Integer
+        Dim kai As Integer = 0
+        Dim c0 As Integer = 0
+
+        Dim wx1 As Single = 0.0
+        Dim wx2 As Single = 0.0
+        Dim wy1 As Single = 0.0
+        Dim wy2 As Single = 0.0
+        ' The second corner of the dragged rectangle comes from imq and imr; it is stored before
+        ' the bounds below are sorted.
+        imk = imq
+        imo = imr
+        ' The buffer row counter restarts at zero, so each pick overwrites imz from row 1.
+        ina = 0
+
+        ma.mh.ItijiKaku4Count = 0
+        ma.mh.ItijiKaku3Count = 0
+        ma.mh.ItijiTakakuYukaCount = 0
+
+        ' Selection runs only when WorkSentakuSyile is 0 and WorkStyle is 4 or 5; otherwise only
+        ' the counters are reset.
+        If ma.mh.WorkSentakuSyile = 0 And (ma.mh.WorkStyle = 4 Or ma.mh.WorkStyle = 5) Then
+            ' The corners are sorted so the tests below work whichever way the rectangle was
+            ' dragged.
+            If imi < imk Then
+                wx1 = imi
+                wx2 = imk
+            Else
+                wx1 = imk
+                wx2 = imi
+            End If
+            If imm < imo Then
+                wy1 = imm
+                wy2 = imo
+            Else
+                wy1 = imo
+                wy2 = imm
+            End If
+
+            If ma.mh.LineCount = 0 Then Exit Sub
+
+
+            '------------------------------------------------
+            '                四角形を優先して探す
+            For i = 1 To ma.mh.LineCount
+                ' Every quadrilateral, triangle and raised-floor line gets column 7 set to 7, on
+                ' any floor and whether or not it lies inside the rectangle.
+                If ma.mh.CadData(i, 0) = 2 Or ma.mh.CadData(i, 0) = 5 Or ma.mh.CadData(i, 0) = 500 Then
+                    ma.mh.CadData(i, 7) = 7
+                End If
+            Next i
+
+            If ma.mh.Kaku4Count > 0 Then
+                For kai = 1 To ma.mh.Kaku4Count
+
+                    c = 0
+
+                    For i = 1 To ma.mh.LineCount
+                        ' Both endpoints must lie strictly inside, so a line touching the
+                        ' rectangle edge is not counted.
+                        If ma.mh.CadData(i, 8) = ma.mh.Kaisu And ma.mh.CadData(i, 0) = 2 And ma.mh.CadData(i, 9) = kai And
+                            wx1 < ma.mh.CadData(i, 1) And wx2 > ma.mh.CadData(i, 1) And
+                            wx1 < ma.mh.CadData(i, 3) And wx2 > ma.mh.CadData(i, 3) And
+                            wy1 < ma.mh.CadData(i, 2) And wy2 > ma.mh.CadData(i, 2) And
+                            wy1 < ma.mh.CadData(i, 4) And wy2 > ma.mh.CadData(i, 4) Then
+                            c += 1
+                        End If
+                    Next i
+
+                    ' A quadrilateral is copied only when all four of its edges are inside; a
+                    ' partly covered one is skipped entirely.
+                    If c = 4 Then
+                        ma.mh.ItijiKaku4Count += 1
+
+                        For p = 1 To ma.mh.LineCount
+                            If ma.mh.CadData(p, 8) = ma.mh.Kaisu And ma.mh.CadData(p, 0) = 2 And ma.mh.CadData(p, 9) = kai Then
+                                ina += 1
+                                w4 = 0
+                                ' Columns 0 to 15 are copied, so imz needs at least 17 columns and
+                                ' as many rows as lines copied.
+                                Do
+                                    imz(ina, w4) = ma.mh.CadData(p, w4)
+                                    w4 += 1
+                                Loop Until w4 > 15
+                                ' Column 16 keeps the original shape number and column 9 gets the
+                                ' new buffer number. For example, if quadrilaterals 2 and 5 are
+                                ' picked, they become 1 and 2, with 2 and 5 kept in column 16.
+                                imz(ina, 16) = imz(ina, 9)
+                                imz(ina, 9) = ma.mh.ItijiKaku4Count
+                            End If
+                        Next p
+
+                    End If
+                Next kai
+            End If
+
+            '------------------------------------------------
+            '                三角形
+            If ma.mh.Kaku3Count > 0 Then
+                For kai = 1 To ma.mh.Kaku3Count
+                    c = 0
+
+                    For i = 1 To ma.mh.LineCount
+                        If ma.mh.CadData(i, 8) = ma.mh.Kaisu And ma.mh.CadData(i, 0) = 5 And ma.mh.CadData(i, 9) = kai And
+                            wx1 < ma.mh.CadData(i, 1) And wx2 > ma.mh.CadData(i, 1) And
+                            wx1 < ma.mh.CadData(i, 3) And wx2 > ma.mh.CadData(i, 3) And
+                            wy1 < ma.mh.CadData(i, 2) And wy2 > ma.mh.CadData(i, 2) And
+                            wy1 < ma.mh.CadData(i, 4) And wy2 > ma.mh.CadData(i, 4) Then
+                            c += 1
+                        End If
+                    Next i
+
+                    ' A triangle needs all three of its edges inside.
+                    If c = 3 Then
+                        ma.mh.ItijiKaku3Count += 1
+
+                        For p = 1 To ma.mh.LineCount
+                            If ma.mh.CadData(p, 8) = ma.mh.Kaisu And ma.mh.CadData(p, 0) = 5 And ma.mh.CadData(p, 9) = kai Then
+                                ina += 1
+                                w4 = 0
+                                Do
+                                    imz(ina, w4) = ma.mh.CadData(p, w4)
+                                    w4 += 1
+                                Loop Until w4 > 15
+                                imz(ina, 16) = imz(ina, 9)
+                                imz(ina, 9) = ma.mh.ItijiKaku3Count
+                            End If
+                        Next p
+                    End If
+
+
+                Next kai
+            End If
+
+            '------------------------------------------------
+            '                    高台
+            If ma.mh.TakakuYukaCount > 0 Then
+                For kai = 1 To ma.mh.TakakuYukaCount
+                    c = 0
+                    c0 = 0
+
+                    ' A raised floor has no fixed edge count, so its lines on this floor are
+                    ' counted first to compare against the count found inside.
+                    For i = 1 To ma.mh.LineCount
+                        If ma.mh.CadData(i, 8) = ma.mh.Kaisu And ma.mh.CadData(i, 0) = 500 And ma.mh.CadData(i, 9) = kai Then
+                            c0 += 1
+                        End If
+                    Next i
+
+                    For i = 1 To ma.mh.LineCount
+                        If ma.mh.CadData(i, 8) = ma.mh.Kaisu And ma.mh.CadData(i, 0) = 500 And ma.mh.CadData(i, 9) = kai And
+                            wx1 < ma.mh.CadData(i, 1) And wx2 > ma.mh.CadData(i, 1) And
+                            wx1 < ma.mh.CadData(i, 3) And wx2 > ma.mh.CadData(i, 3) And
+                            wy1 < ma.mh.CadData(i, 2) And wy2 > ma.mh.CadData(i, 2) And
+                            wy1 < ma.mh.CadData(i, 4) And wy2 > ma.mh.CadData(i, 4) Then
+                            c += 1
+                        End If
+                    Next i
+
+                    If c0 = c Then
+                        ma.mh.ItijiTakakuYukaCount += 1
+                        For p = 1 To ma.mh.LineCount
+                            If ma.mh.CadData(p, 8) = ma.mh.Kaisu And ma.mh.CadData(p, 0) = 500 And ma.mh.CadData(p, 9) = kai Then
+                                ina += 1
+                                w4 = 0
+                                Do
+                                    imz(ina, w4) = ma.mh.CadData(p, w4)
+                                    w4 += 1
+                                Loop Until w4 > 15
+                                imz(ina, 16) = imz(ina, 9)
+                                imz(ina, 9) = ma.mh.ItijiTakakuYukaCount
+                            End If
+                        Next p
+                    End If
+
+                Next kai
+            End If
+
+            '------------------------------------------------------------
+            '
+            '                    文字列
+            '
+            '------------------------------------------------------------
+
+            For i = 1 To ma.mh.LineCount
+                ' Text is copied without renumbering column 9 and without a column 16.
+                If ma.mh.CadData(i, 8) = ma.mh.Kaisu And ma.mh.CadData(i, 0) = 11 And
+                    wx1 < ma.mh.CadData(i, 1) And wx2 > ma.mh.CadData(i, 1) And
+                    wx1 < ma.mh.CadData(i, 3) And wx2 > ma.mh.CadData(i, 3) And
+                    wy1 < ma.mh.CadData(i, 2) And wy2 > ma.mh.CadData(i, 2) And
+                    wy1 < ma.mh.CadData(i, 4) And wy2 > ma.mh.CadData(i, 4) Then
+                    ina += 1
+                    w = 0
+                    Do
+                        imz(ina, w) = ma.mh.CadData(i, w)
+                        w += 1
+                    Loop Until w > 15
+                End If
+            Next i
+            If ina > 0 Then
+                ' The reported count covers shapes only; text rows still make ina nonzero but are
+                ' not included.
+                c = ma.mh.ItijiKaku4Count + ma.mh.ItijiKaku3Count + ma.mh.ItijiTakakuYukaCount
+                ' The message box closes on its own after 400 milliseconds.
+                irx(IntPtr.Zero, ma.ml.ozb() & c & ma.ml.ozc(), ma.ml.ғ(), 0, 0, 400)
+                tjr()
+                tpl()
+                tpj()
+                tlz()
+
+
+            Else
+                ' When nothing is found, the screen is redrawn and a beep is sounded.
+                GamenSaihyoji()
+                Console.Beep()
+            End If
+        End If
+
+
+    End Sub
+    '//===================================================================
+    Private Sub tjl()
+
+        '壁座標指定検索
+        Dim i As Integer = 0
+        Dim w As Integer = 0
+        Dim wc As Integer = 0
+        Dim wcs As Integer = 0
+
+        ina = 0 '筆界線情報用のカウンター　直接描画の場合をカウントする
+
+        ' The sorted bounds are stored in ma.mh, so they stay available after this routine
+        ' returns.
+        If imi < imk Then
+            ma.mh.wxx1 = imi
+            ma.mh.wxx2 = imk
+        Else
+            ma.mh.wxx1 = imk
+            ma.mh.wxx2 = imi
+        End If
+        If imm < imo Then
+            ma.mh.wyy1 = imm
+            ma.mh.wyy2 = imo
+        Else
+            ma.mh.wyy1 = imo
+            ma.mh.wyy2 = imm
+        End If
+
+        wc = 0
+        wcs = 0
+        ma.mh.WWorkLine = 0
+
+
+        If ma.mh.WorkSentakuSyile = 13 Then
+
+            ' Wall data is indexed from 0, unlike CadData, which is indexed from 1.
+            For i = 0 To ma.mh.KabetyoCount - 1
+                ' Column 0 is the floor, and columns 1, 2 and 4, 5 are the endpoints; both
+                ' endpoints must be strictly inside.
+                If ma.mh.KabetyoData(i, 0) = ma.mh.Kaisu And
+                    ma.mh.wxx1 < ma.mh.KabetyoData(i, 1) And ma.mh.wxx2 > ma.mh.KabetyoData(i, 1) And
+                    ma.mh.wxx1 < ma.mh.KabetyoData(i, 4) And ma.mh.wxx2 > ma.mh.KabetyoData(i, 4) And
+                    ma.mh.wyy1 < ma.mh.KabetyoData(i, 2) And ma.mh.wyy2 > ma.mh.KabetyoData(i, 2) And
+                    ma.mh.wyy1 < ma.mh.KabetyoData(i, 5) And ma.mh.wyy2 > ma.mh.KabetyoData(i, 5) Then
+                    wc = wc + 1
+                    ' Only WorkStyle 112 marks walls, setting column 9 to 5 and recording the
+                    ' first hit in WWorkLine; other styles only count.
+                    If ma.mh.WorkStyle = 112 Then
+                        If wc = 1 Then ma.mh.WWorkLine = i
+                        ma.mh.KabetyoData(i, 9) = 5
+                    End If
+                End If
+            Next i
+        End If
+
+
+        ' ina always ends up equal to the wall count, so an option other than 13 gives zero and a
+        ' beep.
+        ina = wc
+        If ma.mh.DrawstyleChk = True Then
+            ' tjm runs before the hit check, even when no wall was found.
+            tjm()
+        End If
+
+        If ina > 0 Then
+            ma.mh.EriaSerchChk = True
+        Else
+            GamenSaihyoji()
+            Console.Beep()
+        End If
+
+    End Sub
+
+End Class

@@ -1,0 +1,398 @@
+Imports System.IO
+
+Partial Public Class zokuseihensyu
+    Inherits System.Windows.Forms.Form
+
+    '基本情報ファイル関連
+    ''' <summary>
+    ''' Diagonal, X and Y base lengths for the Tag 7 rescale in Button増減_Click.
+    ''' </summary>
+    Private jzl
+    Private jzm
+    Private jzn
+
+    '壁可変グループチェック
+    Private Sub CheckBox1_CheckedChanged(ByVal aa As System.Object, ByVal ab As System.EventArgs) Handles CheckBox1.CheckedChanged
+
+        ' In these two modes a checked group forces the X direction and locks out Y.
+        If (defo.WorkSentakuSyile = 1) Or (defo.WorkSentakuSyile = 9) Then '置き換えまたは壁可変グループ追加の時
+            If CheckBox1.Checked Then
+                RadioButtonＸ方向.Checked = True
+                RadioButtonＹ方向.Enabled = False
+            Else
+                RadioButtonＹ方向.Enabled = True
+            End If
+        End If
+
+        ' The rotation angle can be entered only while the group box is checked.
+        If Not CheckBox1.Checked Then
+            Label12.Enabled = False
+            Label13.Enabled = False
+            Text回転角度.Enabled = False
+        Else
+            Label12.Enabled = True
+            Label13.Enabled = True
+            Text回転角度.Enabled = True
+        End If
+    End Sub
+
+    'ゾーン２チェック
+    Private Sub Checkゾーン２_CheckedChanged(ByVal aa As System.Object, ByVal ab As System.EventArgs) Handles Checkゾーン２.CheckedChanged
+
+        ' Unchecking also clears the combined zone 2, 4 and 24 fields, not just the zone 2
+        ' correction fields.
+        If Not Checkゾーン２.Checked Then
+            Textゾーン２補正距離.Text = ""
+            Textゾーン２補正床倍.Text = ""
+            Textゾーン２補正種類.Text = ""
+            Textゾーン２補正距離.Enabled = False
+            Textゾーン２補正床倍.Enabled = False
+            Textゾーン２補正種類.Enabled = False
+            Label67.Enabled = False
+            Label71.Enabled = False
+            Label72.Enabled = False
+            Text合成ゾーン２種類.Text = ""
+            Text合成ゾーン２床倍.Text = ""
+            Text合成ゾーン２距離.Text = ""
+            Text合成ゾーン４種類.Text = ""
+            Text合成ゾーン４床倍.Text = ""
+            Text合成ゾーン４距離.Text = ""
+            Text合成ゾーン２４種類.Text = ""
+            Text合成ゾーン２４床倍.Text = ""
+            Text合成ゾーン２４距離.Text = ""
+        Else
+            Textゾーン２補正距離.Enabled = True
+            Textゾーン２補正床倍.Enabled = True
+            Textゾーン２補正種類.Enabled = True
+            Label67.Enabled = True
+            Label71.Enabled = True
+            Label72.Enabled = True
+        End If
+    End Sub
+
+    '床見積り用の部屋名(フォーカスＧＥＴ）
+    Private Sub Combo部屋名_Click(ByVal aa As System.Object, ByVal ab As System.EventArgs) Handles Combo部屋名.Click
+
+        ' When Kaidate is 0, these three names are refused and the box is cleared.
+        If (defo.Kaidate = 0) And (Combo部屋名.Text = menj.TENJ_H() Or Combo部屋名.Text = menj.TENJ_Y() Or Combo部屋名.Text = menj.DEFAULTS_kfz()) Then
+            MessageBox.Show(menj.MSG_kga1, menj.TENJ_k, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Combo部屋名.Text = ""
+        End If
+    End Sub
+
+    '部屋名の追加
+    Private Sub Button部屋名_Click(ByVal aa As System.Object, ByVal ab As System.EventArgs) Handles ButtonRadio部屋名Bal.Click, Button部屋名削除.Click, Button部屋名追加.Click
+
+        ' Any error, including file I/O, ends here with MSG_ks16.
+        On Error GoTo ERR_SUB
+
+        Dim i As Integer
+        Dim FN As Integer
+        Dim fnn As String
+        Dim Ch() As Integer
+        Dim name1 As String
+
+
+        ' Indexes 0 to 100 are used, so jzd must hold 101 entries. The first empty entry ends the
+        ' list everywhere below.
+        For i = 0 To 100
+            jzd(i) = ""
+        Next i
+
+        ' With no file, delete stops here, while add goes on with an empty list and creates the
+        ' file.
+        If Dir(defo.KihonFolder & menj.KIHO_部屋) = "" Then
+            If aa.Tag = 1 Then
+                Exit Sub
+            End If
+        Else
+            FN = FreeFile()
+            FileOpen(FN, defo.KihonFolder & menj.KIHO_部屋, OpenMode.Input)
+            Dim R As Integer = 0
+            Do Until EOF(FN)
+                jzd(R) = LineInput(FN)
+                R += 1
+                ' Lines after the 101st are never read.
+                If R = 101 Then
+                    Exit Do
+                End If
+            Loop
+
+            Ch = New Integer(0) {}
+            Ch(0) = FN
+            FileClose(Ch)
+        End If
+
+        Dim i1
+        ' Tag 0 adds, 1 deletes and 2 sets TENJ_H. Tag 2 is refused when Kaidate is 0, the same
+        ' rule the combo click enforces.
+        If aa.Tag = 0 Then
+            If MessageBox.Show(menj.MSG_kga5, menj.TENJ_kt, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then
+                Exit Sub
+            End If
+
+            fnn = Dir(defo.KihonFolder & menj.KIHO_部屋, FileAttribute.Normal)
+            If fnn <> "" Then
+                For i = 0 To 100
+                    If jzd(i) = "" Then
+                        Exit For
+                    End If
+                    If Combo部屋名.Text = jzd(i) Then
+                        MessageBox.Show(menj.MSG_kga15, menj.TENJ_ss, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+                        Exit Sub
+                    End If
+                Next i
+
+                ' i is the first free slot. 101 means every slot is taken.
+                i1 = i
+                If i1 = 101 Then
+                    MessageBox.Show(menj.MSG_kga6, menj.TENJ_ss, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+                    Exit Sub
+                End If
+            Else
+                i1 = 0
+            End If
+            jzd(i1) = Combo部屋名.Text
+            i1 = i1 + 1
+
+
+            Combo部屋名.Items.Clear()
+            ' The file is always rewritten in full from jzd, not appended to.
+            If Dir(defo.KihonFolder & menj.KIHO_部屋, FileAttribute.Normal) <> "" Then
+                File.Delete(defo.KihonFolder & menj.KIHO_部屋)
+            End If
+            FN = FreeFile()
+            FileOpen(FN, defo.KihonFolder & menj.KIHO_部屋, OpenMode.Output)
+            If i1 = 0 Then
+            Else
+                For i = 0 To i1 - 1
+                    PrintLine(FN, jzd(i))
+                    Combo部屋名.Items.Add(jzd(i))
+                Next i
+            End If
+            Ch = New Integer(0) {}
+            Ch(0) = FN
+            FileClose(Ch)
+
+            ' i1 is at least 1 here, so this is the name just added.
+            Combo部屋名.Text = jzd(i1 - 1)
+
+            My.Forms.maincad.List室名一覧.Items.Clear()
+            FN = FreeFile()
+            FileOpen(FN, defo.KihonFolder & menj.KIHO_部屋, OpenMode.Input)
+            ' The main list is rebuilt as a blank line, the file's names, TENJ_H, then another
+            ' blank line. The delete branch keeps the same layout.
+            My.Forms.maincad.List室名一覧.Items.Add("")
+            Do Until EOF(FN)
+                My.Forms.maincad.List室名一覧.Items.Add(LineInput(FN))
+            Loop
+            Ch = New Integer(0) {}
+            Ch(0) = FN
+            FileClose(Ch)
+
+            My.Forms.maincad.List室名一覧.Items.Add(menj.TENJ_H)
+            My.Forms.maincad.List室名一覧.Items.Add("")
+
+        ElseIf aa.Tag = 1 Then
+            If MessageBox.Show(menj.MSG_kga7, menj.TENJ_kt, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then
+                Exit Sub
+            End If
+            fnn = Dir(defo.KihonFolder & menj.KIHO_部屋, FileAttribute.Normal)
+            If fnn <> "" Then
+                For i = 0 To 100
+                    If Combo部屋名.Text = jzd(i) Then
+                        Exit For
+                    End If
+                Next i
+                ' 101 means the name was not found in the list.
+                If i = 101 Then
+                    MessageBox.Show(menj.MSG_kga8, menj.TENJ_ss, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+                    Exit Sub
+                End If
+            End If
+
+            name1 = Combo部屋名.Text
+
+            Combo部屋名.Items.Clear()
+            If Dir(defo.KihonFolder & menj.KIHO_部屋, FileAttribute.Normal) <> "" Then
+                File.Delete(defo.KihonFolder & menj.KIHO_部屋)
+            End If
+            FN = FreeFile()
+            FileOpen(FN, defo.KihonFolder & menj.KIHO_部屋, OpenMode.Output)
+            ' Every entry equal to the name is dropped, duplicates included.
+            For i = 0 To 100
+                If jzd(i) = "" Then
+                    Exit For
+                End If
+                If name1 = jzd(i) Then
+                Else
+                    PrintLine(FN, jzd(i))
+                    Combo部屋名.Items.Add(jzd(i))
+                End If
+            Next i
+            Ch = New Integer(0) {}
+            Ch(0) = FN
+            FileClose(Ch)
+
+            My.Forms.maincad.List室名一覧.Items.Clear()
+            FN = FreeFile()
+            FileOpen(FN, defo.KihonFolder & menj.KIHO_部屋, OpenMode.Input)
+            My.Forms.maincad.List室名一覧.Items.Add("")
+            Do Until EOF(FN)
+                My.Forms.maincad.List室名一覧.Items.Add(LineInput(FN))
+            Loop
+            Ch = New Integer(0) {}
+            Ch(0) = FN
+            FileClose(Ch)
+
+            My.Forms.maincad.List室名一覧.Items.Add(menj.TENJ_H)
+            My.Forms.maincad.List室名一覧.Items.Add("")
+        ElseIf aa.Tag = 2 Then '２階の時
+            If defo.Kaidate = 0 Then 'まず１階かどうかをチェック
+                MessageBox.Show(menj.MSG_kga16, menj.TENJ_k, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Combo部屋名.Text = ""
+            Else
+                Combo部屋名.Text = menj.TENJ_H
+            End If
+        End If
+        Exit Sub
+
+ERR_SUB:
+        MessageBox.Show(menj.MSG_ks16, menj.TENJ_e, MessageBoxButtons.OK, MessageBoxIcon.Error)
+
+    End Sub
+
+    '斜め軸長増減のチェック
+    Private Sub Button増減_Click(ByVal aa As System.Object, ByVal ab As System.EventArgs) Handles Button7.Click, Button1.Click, Button2.Click, Button3.Click, Button4.Click, Button5.Click, Button6.Click
+
+        If aa.Tag = 7 Then '斜め軸長からの増減時
+            If Val(Text斜め軸長.Text) + Val(Text斜め軸増減.Text) <= 0 Then
+                MessageBox.Show(menj.MSG_kga3, menj.TENJ_k, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Exit Sub
+            End If
+
+            ' jzl is the divisor below, and zero in any of the three stops the rescale. Left unset
+            ' they compare equal to 0, so nothing changes until they hold lengths.
+            If (jzm = 0) Or (jzn = 0) Or (jzl = 0) Then
+                Exit Sub
+            End If
+
+
+            ' The diagonal must be updated before the X and Y lines, which read it back from the
+            ' text box.
+            Text斜め軸長.Text = Val(Text斜め軸長.Text) + Val(Text斜め軸増減.Text)
+            Text斜め軸増減.Text = menj.KEISY_DISP_ND
+
+            ' Scales X and Y by the same ratio as the new diagonal to the stored one. With jzm 3,
+            ' jzn 4, jzl 5 and a new diagonal of 10, X becomes 6 and Y becomes 8. Math.Round
+            ' rounds halves to even.
+            TextＸ方向長.Text = Format(Math.Round((jzm * Val(Text斜め軸長.Text)) / jzl), menj.KEISY_DISP_ND)
+            TextＹ方向長.Text = Format(Math.Round((jzn * Val(Text斜め軸長.Text)) / jzl), menj.KEISY_DISP_ND)
+
+            ' The rounded lengths, cut to one decimal, become the base for the next step, so
+            ' repeated steps scale from displayed values.
+            jzm = Fix(Val(TextＸ方向長.Text) * 10) / 10
+            jzn = Fix(Val(TextＹ方向長.Text) * 10) / 10
+            jzl = Fix(Val(Text斜め軸長.Text) * 10) / 10
+
+        ElseIf aa.Tag = 1 Then
+            ' Tags 1 to 3 store the current increments in defo.ZoGenChi, and tags 4 to 6 put them
+            ' back in the boxes.
+            defo.ZoGenChi(0) = Val(TextＸ方向増減.Text)
+        ElseIf aa.Tag = 2 Then
+            defo.ZoGenChi(1) = Val(TextＹ方向増減.Text)
+        ElseIf aa.Tag = 3 Then
+            defo.ZoGenChi(2) = Val(Text斜め軸増減.Text)
+        ElseIf aa.Tag = 4 Then
+            TextＸ方向増減.Text = Format(defo.ZoGenChi(0), menj.KEISY_DISP_ND)
+        ElseIf aa.Tag = 5 Then
+            TextＹ方向増減.Text = Format(defo.ZoGenChi(1), menj.KEISY_DISP_ND)
+        ElseIf aa.Tag = 6 Then
+            Text斜め軸増減.Text = Format(defo.ZoGenChi(2), menj.KEISY_DISP_ND)
+        End If
+    End Sub
+
+    '合成ゾーン床見積り計算
+    Private Sub Text合成ゾーン_TextChanged(ByVal aa As System.Object, ByVal ab As System.EventArgs) Handles Text合成ゾーン１距離.TextChanged, Text合成ゾーン１床倍.TextChanged, Text合成ゾーン４距離.TextChanged, Text合成ゾーン４床倍.TextChanged, Text合成ゾーン３距離.TextChanged, Text合成ゾーン３床倍.TextChanged, Text合成ゾーン２距離.TextChanged, Text合成ゾーン２床倍.TextChanged
+
+        ' Tags come in pairs per zone, one for distance and one for multiplier: 2/3 zone 1, 6/7
+        ' zone 2, 10/11 zone 3, 14/15 zone 4. The amount is multiplier times distance over 1000,
+        ' so 2.5 and 1820 give 4.55.
+        If (aa.Tag = 2) Or (aa.Tag = 3) Then
+            Text合成ゾーン１床量.Text = Format(Val(Text合成ゾーン１床倍.Text) * Val(Text合成ゾーン１距離.Text) / 1000, menj.KEISY_DISP_ST)
+            ' Val reads empty or non-numeric text as 0, so an incomplete pair leaves the amount
+            ' blank rather than 0.
+            If Val(Text合成ゾーン１床量.Text) = 0 Then
+                Text合成ゾーン１床量.Text = ""
+            End If
+        ElseIf (aa.Tag = 6) Or (aa.Tag = 7) Then
+            Text合成ゾーン２床量.Text = Format(Val(Text合成ゾーン２床倍.Text) * Val(Text合成ゾーン２距離.Text) / 1000, menj.KEISY_DISP_ST)
+            If Val(Text合成ゾーン２床量.Text) = 0 Then
+                Text合成ゾーン２床量.Text = ""
+            End If
+        ElseIf (aa.Tag = 10) Or (aa.Tag = 11) Then
+            Text合成ゾーン３床量.Text = Format(Val(Text合成ゾーン３床倍.Text) * Val(Text合成ゾーン３距離.Text) / 1000, menj.KEISY_DISP_ST)
+            If Val(Text合成ゾーン３床量.Text) = 0 Then
+                Text合成ゾーン３床量.Text = ""
+            End If
+        ElseIf (aa.Tag = 14) Or (aa.Tag = 15) Then
+            Text合成ゾーン４床量.Text = Format(Val(Text合成ゾーン４床倍.Text) * Val(Text合成ゾーン４距離.Text) / 1000, menj.KEISY_DISP_ST)
+            If Val(Text合成ゾーン４床量.Text) = 0 Then
+                Text合成ゾーン４床量.Text = ""
+            End If
+        End If
+
+    End Sub
+
+    '数値入力時のチェック
+    Private Sub Text数値_KeyPress(ByVal aa As System.Object, ByVal ab As System.Windows.Forms.KeyPressEventArgs) Handles Text回転角度.KeyPress, Text火打Ｘオフセット.KeyPress, Text火打Ｙオフセット.KeyPress, TextＹ座標オフセット.KeyPress, TextＸ座標オフセット.KeyPress, Text物置高.KeyPress, TextＸ座標基準.KeyPress, TextＹ座標基準.KeyPress, Text斜め軸長.KeyPress, TextＹ方向長.KeyPress, TextＸ方向増減.KeyPress, TextＹ方向増減.KeyPress, Text斜め軸増減.KeyPress, TextBox1.KeyPress
+
+        '数値及び「小数点」及びマイナス記号以外は入力無効にする
+        If (ab.KeyChar < menj.NKEISY_INPTT_ZERO) Or (ab.KeyChar > menj.NKEISY_INPTT_9) Then
+            If (ab.KeyChar <> menj.KEISY_INPTT_TEN) And (ab.KeyChar <> menj.KEISY_INPTT_GENTN) And (ab.KeyChar <> menj.KEISY_INPTT_MAINAS) Then
+                ab.Handled = True
+            End If
+        End If
+    End Sub
+
+    '理論間口選択のチェック
+    Private Sub Radio理論間口_CheckedChanged(ByVal aa As System.Object, ByVal ab As System.EventArgs) Handles Radioなし.CheckedChanged, RadioT1.CheckedChanged, RadioT2.CheckedChanged, RadioT3.CheckedChanged
+
+        ' All four buttons are reset first, so only the one matching the sender's Tag stays
+        ' highlighted.
+        RadioT1.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
+        RadioT2.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
+        RadioT3.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
+        Radioなし.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
+
+        If aa.Tag = 0 Then
+            RadioT1.BackColor = System.Drawing.Color.FromArgb(CType( _
+            CType(192, Byte), Integer), CType( _
+            CType(255, Byte), Integer), CType( _
+            CType(255, Byte), Integer))
+        End If
+
+        If aa.Tag = 1 Then
+            RadioT2.BackColor = System.Drawing.Color.FromArgb(CType( _
+            CType(192, Byte), Integer), CType( _
+            CType(255, Byte), Integer), CType( _
+            CType(255, Byte), Integer))
+        End If
+
+        If aa.Tag = 2 Then
+            RadioT3.BackColor = System.Drawing.Color.FromArgb(CType( _
+            CType(192, Byte), Integer), CType( _
+            CType(255, Byte), Integer), CType( _
+            CType(255, Byte), Integer))
+        End If
+
+        If aa.Tag = 3 Then
+            Radioなし.BackColor = System.Drawing.Color.FromArgb(CType( _
+            CType(192, Byte), Integer), CType( _
+            CType(255, Byte), Integer), CType( _
+            CType(255, Byte), Integer))
+        End If
+
+    End Sub
+
+End Class

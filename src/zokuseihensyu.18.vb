@@ -1,0 +1,613 @@
+Imports VB = Microsoft.VisualBasic
+Partial Public Class zokuseihensyu
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' tpi and yw are the inputs to HiutiSanteiSub; tpj and wcjx hold its results.
+    ''' </summary>
+    Dim tpi As Integer
+    Dim tpj As Integer
+    Dim wcjx As Single
+    Dim yw As Single
+
+    ''' <summary>
+    ''' Lists the strength and part quantities of the wall specification coded in
+    ''' SutiNyurokuData(5), and enables the brace-direction group only when a listed line starts
+    ''' with Whj.F筋.
+    ''' </summary>
+    Private Sub KabeSiyoHyoji()
+        Dim k1 As Single
+        Dim k2 As Integer
+        Dim k3 As Integer = -1
+
+        ' タイトル(見出し)
+        ListBox8.Items.Clear()
+        ListBox8.Visible = True
+
+        ' Stored codes 11 to 30 map to KabeYoso rows 0 to 19, e.g. 15 gives row 4. Val returns 0
+        ' for non-numeric text, which gives −11 and exits.
+        k2 = Val(SutiNyurokuData(5)) - 11
+
+        '工法に誤りがあるためそのk3は見せない
+        If k2 < 0 Then
+            Exit Sub
+        End If
+
+        If k2 > 19 Then
+            Exit Sub
+        End If
+
+        k1 = Val(KabeYoso(k2, 6))
+        Dim wOshikiri As Single
+        ' A row with strength 0 or less lists nothing, which also disables the brace group below.
+        If Val(KabeYoso(k2, 6)) > 0 Then
+            ' The second value comes from column 8 when special-wall calculation is on, column 8
+            ' exceeds 5 and column 9 is 0; otherwise from column 13 when column 9 is 1 and column
+            ' 13 exceeds the strength. If it stays 0, only the strength is shown.
+            If (TokusyuKabeNkeisanChk = True) And Val(KabeYoso(k2, 8)) > 5 And Val(KabeYoso(k2, 9)) = 0 Then
+                wOshikiri = Val(KabeYoso(k2, 8))
+            ElseIf (Val(KabeYoso(k2, 9)) = 1) And (Val(KabeYoso(k2, 6)) < Val(KabeYoso(k2, 13))) Then
+                wOshikiri = Val(KabeYoso(k2, 13))
+            End If
+            If wOshikiri = 0 Then
+                If (maincad.Radio軸組工法.Checked = True) Then
+                    ListBox8.Items.Add(Whj.プ強 & Format(k1, Whj.KB) & Whj.寸)
+                Else
+                    ListBox8.Items.Add(Whj.プ強 & Format(k1, Whj.KB))
+                End If
+            Else
+                ' The second value is shown only for the 軸組 method; the other method always lists
+                ' the strength alone.
+                If (maincad.Radio軸組工法.Checked = True) Then
+                    ListBox8.Items.Add(Whj.プ強 & Format(k1, Whj.KB) & Whj.寸 & Format(wOshikiri, Whj.KB))
+                Else
+                    ListBox8.Items.Add(Whj.プ強 & Format(k1, Whj.KB))
+                End If
+            End If
+
+            ' Empty quantity columns are skipped, so the list holds one to four lines.
+            If Not KabeYoso(k2, 0) = "" Then
+                ListBox8.Items.Add(Whj.個所単位数量 & KabeYoso(k2, 0))
+            End If
+            If Not KabeYoso(k2, 1) = "" Then
+                ListBox8.Items.Add(Whj.個所単位数量 & KabeYoso(k2, 1))
+            End If
+            If Not KabeYoso(k2, 2) = "" Then
+                ListBox8.Items.Add(Whj.個所単位数量 & KabeYoso(k2, 2))
+            End If
+
+        End If
+        ' FindString matches by prefix without regard to case and returns −1 when no line matches.
+        k3 = ListBox8.FindString(Whj.F筋)
+
+        If k3 = -1 Then
+            Group筋かい方向.Enabled = False
+        Else
+            Group筋かい方向.Enabled = True
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Shows the heading and the WakuKabeSiyoList entry for the checked wall-rate button, with 壁05
+    ''' to 壁50 mapping to indexes 0 to 9. The first checked button wins, and with none checked the
+    ''' list is left empty.
+    ''' </summary>
+    Private Sub WakuKabeSiyoHyoji()
+        ' タイトル(見出し)
+        ListBox8.Items.Clear()
+        If RadioButton壁05.Checked = True Then
+            ListBox8.Items.Add(Whj.F03)
+            ListBox8.Items.Add(WakuKabeSiyoList(0))
+        ElseIf RadioButton壁10.Checked = True Then
+            ListBox8.Items.Add(Whj.F04)
+            ListBox8.Items.Add(WakuKabeSiyoList(1))
+        ElseIf RadioButton壁15.Checked = True Then
+            ListBox8.Items.Add(Whj.F05)
+            ListBox8.Items.Add(WakuKabeSiyoList(2))
+        ElseIf RadioButton壁20.Checked = True Then
+            ListBox8.Items.Add(Whj.F06)
+            ListBox8.Items.Add(WakuKabeSiyoList(3))
+        ElseIf RadioButton壁25.Checked = True Then
+            ListBox8.Items.Add(Whj.F07)
+            ListBox8.Items.Add(WakuKabeSiyoList(4))
+        ElseIf RadioButton壁30.Checked = True Then
+            ListBox8.Items.Add(Whj.F08)
+            ListBox8.Items.Add(WakuKabeSiyoList(5))
+        ElseIf RadioButton壁35.Checked = True Then
+            ListBox8.Items.Add(Whj.F09)
+            ListBox8.Items.Add(WakuKabeSiyoList(6))
+        ElseIf RadioButton壁40.Checked = True Then
+            ListBox8.Items.Add(Whj.F10)
+            ListBox8.Items.Add(WakuKabeSiyoList(7))
+        ElseIf RadioButton壁45.Checked = True Then
+            ListBox8.Items.Add(Whj.F11)
+            ListBox8.Items.Add(WakuKabeSiyoList(8))
+        ElseIf RadioButton壁50.Checked = True Then
+            ListBox8.Items.Add(Whj.F12)
+            ListBox8.Items.Add(WakuKabeSiyoList(9))
+        End If
+        ListBox8.Visible = True
+    End Sub
+
+    ''' <summary>
+    ''' Lists the surface-material strength for code SutiNyurokuData(6). Codes below 5 read their
+    ''' own row; codes 5 and 53 read rows 5 and 6, whose column 0 names a pairing of two rows from 0
+    ''' to 4.
+    ''' </summary>
+    Private Sub MenZaiSeinoHyoji()
+        Dim k2 As Integer
+        Dim k4 As Single
+        Dim wSo As Single = 0
+
+        ' タイトル(見出し)
+        ListBox8.Items.Clear()
+        ListBox8.Visible = True
+
+        k2 = Val(SutiNyurokuData(6))
+
+        ' Code 53 is kept in row 6, so its strength is read there.
+        If k2 = 53 Then
+            k4 = Val(MenZaiSeino(6, 1))
+        Else
+            k4 = Val(MenZaiSeino(k2, 1))
+        End If
+
+        ' Codes other than those below 5, 5 and 53 still read k4 but list nothing.
+        If k2 < 5 Then
+            ListBox8.Items.Add(Whj.F24 & Format(k4, Whj.KB))
+            If MenZaiSeino(k2, 0) = "" Then
+                ListBox8.Items.Add(Whj.F25)
+            Else
+                ListBox8.Items.Add(Whj.F26 & MenZaiSeino(k2, 0))
+            End If
+        ElseIf k2 = 5 Then
+            ListBox8.Items.Add(Whj.F24 & Format(k4, Whj.KB))
+
+            ' Pairings: F27 uses rows 0 and 2, F28 and F29 rows 0 and 3, F30 rows 1 and 2, F31
+            ' rows 1 and 3, F32 rows 1 and 4. An empty entry shows F25 so the list keeps two
+            ' lines, and a name matching none lists the strength alone.
+            If MenZaiSeino(5, 0) = Whj.F27 Then
+                If MenZaiSeino(0, 0) = "" Then
+                    ListBox8.Items.Add(Whj.F25)
+                Else
+                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(0, 0))
+                End If
+                If MenZaiSeino(2, 0) = "" Then
+                    ListBox8.Items.Add(Whj.F25)
+                Else
+                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(2, 0))
+                End If
+            ElseIf MenZaiSeino(5, 0) = Whj.F28 Then
+                If MenZaiSeino(0, 0) = "" Then
+                    ListBox8.Items.Add(Whj.F25)
+                Else
+                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(0, 0))
+                End If
+                If MenZaiSeino(3, 0) = "" Then
+                    ListBox8.Items.Add(Whj.F25)
+                Else
+                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(3, 0))
+                End If
+            ElseIf MenZaiSeino(5, 0) = Whj.F29 Then
+                If MenZaiSeino(0, 0) = "" Then
+                    ListBox8.Items.Add(Whj.F25)
+                Else
+                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(0, 0))
+                End If
+                If MenZaiSeino(3, 0) = "" Then
+                    ListBox8.Items.Add(Whj.F25)
+                Else
+                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(3, 0))
+                End If
+            ElseIf MenZaiSeino(5, 0) = Whj.F30 Then
+                If MenZaiSeino(1, 0) = "" Then
+                    ListBox8.Items.Add(Whj.F25)
+                Else
+                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(1, 0))
+                End If
+                If MenZaiSeino(2, 0) = "" Then
+                    ListBox8.Items.Add(Whj.F25)
+                Else
+                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(2, 0))
+                End If
+            ElseIf MenZaiSeino(5, 0) = Whj.F31 Then
+                If MenZaiSeino(1, 0) = "" Then
+                    ListBox8.Items.Add(Whj.F25)
+                Else
+                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(1, 0))
+
+                End If
+                If MenZaiSeino(3, 0) = "" Then
+                    ListBox8.Items.Add(Whj.F25)
+                Else
+                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(3, 0))
+
+                End If
+            ElseIf MenZaiSeino(5, 0) = Whj.F32 Then
+                If MenZaiSeino(1, 0) = "" Then
+                    ListBox8.Items.Add(Whj.F25)
+                Else
+                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(1, 0))
+                End If
+                If MenZaiSeino(4, 0) = "" Then
+                    ListBox8.Items.Add(Whj.F25)
+                Else
+                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(4, 0))
+                End If
+            End If
+        ElseIf k2 = 53 Then
+            ListBox8.Items.Add(Whj.F24 & Format(k4, Whj.KB))
+
+            ' Same pairings as for code 5, read from row 6.
+            If MenZaiSeino(6, 0) = Whj.F27 Then
+                If MenZaiSeino(0, 0) = "" Then
+                    ListBox8.Items.Add(Whj.F25)
+                Else
+                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(0, 0))
+                End If
+                If MenZaiSeino(2, 0) = "" Then
+                    ListBox8.Items.Add(Whj.F25)
+                Else
+                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(2, 0))
+                End If
+            ElseIf MenZaiSeino(6, 0) = Whj.F28 Then
+                If MenZaiSeino(0, 0) = "" Then
+                    ListBox8.Items.Add(Whj.F25)
+                Else
+                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(0, 0))
+                End If
+                If MenZaiSeino(3, 0) = "" Then
+                    ListBox8.Items.Add(Whj.F25)
+                Else
+                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(3, 0))
+                End If
+            ElseIf MenZaiSeino(6, 0) = Whj.F29 Then
+                If MenZaiSeino(0, 0) = "" Then
+                    ListBox8.Items.Add(Whj.F25)
+                Else
+                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(0, 0))
+                End If
+                If MenZaiSeino(3, 0) = "" Then
+                    ListBox8.Items.Add(Whj.F25)
+                Else
+                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(3, 0))
+                End If
+            ElseIf MenZaiSeino(6, 0) = Whj.F30 Then
+                If MenZaiSeino(1, 0) = "" Then
+                    ListBox8.Items.Add(Whj.F25)
+                Else
+                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(1, 0))
+                End If
+                If MenZaiSeino(2, 0) = "" Then
+                    ListBox8.Items.Add(Whj.F25)
+                Else
+                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(2, 0))
+                End If
+            ElseIf MenZaiSeino(6, 0) = Whj.F31 Then
+                If MenZaiSeino(1, 0) = "" Then
+                    ListBox8.Items.Add(Whj.F25)
+                Else
+                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(1, 0))
+
+                End If
+                If MenZaiSeino(3, 0) = "" Then
+                    ListBox8.Items.Add(Whj.F25)
+                Else
+                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(3, 0))
+
+                End If
+            ElseIf MenZaiSeino(6, 0) = Whj.F32 Then
+                If MenZaiSeino(1, 0) = "" Then
+                    ListBox8.Items.Add(Whj.F25)
+                Else
+                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(1, 0))
+                End If
+                If MenZaiSeino(4, 0) = "" Then
+                    ListBox8.Items.Add(Whj.F25)
+                Else
+                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(4, 0))
+                End If
+            End If
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' Maps tpi and yw to a table index tpj and a coefficient wcjx, then writes the matching info
+    ''' text. tpi 0 to 2 and 3 to 5 form two groups that share the same coefficients but use
+    ''' separate index ranges, 21 to 29 and 30 to 38.
+    ''' </summary>
+    Public Sub HiutiSanteiSub()
+
+        Dim Hs(3) As Object
+
+        ' In this group yw picks the band (up to 2.5, up to 3.3, up to 5.0) and tpi the column, so
+        ' tpj is 21 + 3 × band + tpi. Example: tpi 1 and yw 3.0 give band 1, tpj 25, wcjx 0.36.
+        If (tpi < 3) Then
+            If yw <= 2.5 Then
+                If tpi = 0 Then
+                    tpj = 21
+                    wcjx = 0.8
+                ElseIf tpi = 1 Then
+                    tpj = 22
+                    wcjx = 0.6
+                Else
+                    tpj = 23
+                    wcjx = 0.5
+                End If
+            ElseIf yw <= 3.3 Then
+                ' This band's coefficients are the first band's times 0.6, e.g. 0.8 × 0.6 = 0.48.
+                If tpi = 0 Then
+                    tpj = 24
+                    wcjx = 0.48
+                ElseIf tpi = 1 Then
+                    tpj = 25
+                    wcjx = 0.36
+                Else
+                    tpj = 26
+                    wcjx = 0.3
+                End If
+            ElseIf yw <= 5.0 Then
+                ' This band's coefficients are the first band's times 0.3, e.g. 0.6 × 0.3 = 0.18.
+                If tpi = 0 Then
+                    tpj = 27
+                    wcjx = 0.24
+                ElseIf tpi = 1 Then
+                    tpj = 28
+                    wcjx = 0.18
+                Else
+                    tpj = 29
+                    wcjx = 0.15
+                End If
+            Else
+                ' yw above 5.0 is outside the table, and tpj 0 with wcjx 0 marks no coefficient.
+                tpj = 0
+                wcjx = 0.0
+            End If
+        Else
+            ' Here tpj is 30 + 3 × band + (tpi − 3). Example: tpi 4 and yw 4.0 give band 2, tpj
+            ' 37, wcjx 0.18.
+            If yw <= 2.5 Then
+                If tpi = 3 Then
+                    tpj = 30
+                    wcjx = 0.8
+                ElseIf tpi = 4 Then
+                    tpj = 31
+                    wcjx = 0.6
+                Else
+                    tpj = 32
+                    wcjx = 0.5
+                End If
+            ElseIf yw <= 3.3 Then
+                If tpi = 3 Then
+                    tpj = 33
+                    wcjx = 0.48
+                ElseIf tpi = 4 Then
+                    tpj = 34
+                    wcjx = 0.36
+                Else
+                    tpj = 35
+                    wcjx = 0.3
+                End If
+            ElseIf yw <= 5.0 Then
+                If tpi = 3 Then
+                    tpj = 36
+                    wcjx = 0.24
+                ElseIf tpi = 4 Then
+                    tpj = 37
+                    wcjx = 0.18
+                Else
+                    tpj = 38
+                    wcjx = 0.15
+                End If
+            Else
+                tpj = 0
+                wcjx = 0.0
+            End If
+        End If
+
+        ' For a tpi outside 0 to 5 no branch matches and Hs stays Nothing, which the & operator
+        ' joins as empty text.
+        If tpi = 0 Or tpi = 3 Then
+            Hs(0) = Whj.甲 : Hs(1) = Whj.夫 : Hs(2) = Whj.梁 : Hs(3) = Whj.雨
+        ElseIf tpi = 1 Or tpi = 4 Then
+            Hs(0) = Whj.注 : Hs(1) = Whj.防 : Hs(2) = Whj.鉄 : Hs(3) = Whj.火
+        ElseIf tpi = 2 Or tpi = 5 Then
+            Hs(0) = Whj.外 : Hs(1) = Whj.屋 : Hs(2) = Whj.区 : Hs(3) = Whj.そ
+        End If
+
+        ' Hs(3) leads the text and Hs(0) to Hs(2) follow H02 to H04, so the order of Hs is not the
+        ' order of display.
+        Label情報.Text = Hs(3) & Whj.HSep & Whj.H01 & Whj.HSep & Whj.H02 & Hs(0) & Whj.HSep & Whj.H03 & Hs(1) & Whj.HSep & Whj.H04 & Hs(2) & Whj.HSep & Whj.H05
+
+    End Sub
+
+
+    ''' <summary>
+    ''' Flips the floor-rigidity view check on the main window, then redraws so the drawing matches
+    ''' the new state.
+    ''' </summary>
+    Private Sub Button床剛性表示_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button床剛性表示.Click
+        If maincad.床区画床剛性表示ToolStripMenuItem.Checked = False Then
+            maincad.床区画床剛性表示ToolStripMenuItem.Checked = True
+        ElseIf maincad.床区画床剛性表示ToolStripMenuItem.Checked = True Then
+            maincad.床区画床剛性表示ToolStripMenuItem.Checked = False
+        End If
+
+        maincad.GamenSaihyoji()
+
+    End Sub
+    ''' <summary>
+    ''' Up and Down step through a closed ring: 区画名称, 区画面積, 最短距離１, 最短距離２, then the zone 1 and zone 2
+    ''' fields for 補正種類, 補正床倍 and 補正距離, and back to 区画名称. Each handler names its neighbours, so
+    ''' adding a field means changing the two handlers next to it.
+    ''' </summary>
+    Private Sub Text区画名称_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Text区画名称.KeyDown
+        Select Case e.KeyCode
+            Case Keys.Up
+                ' Up from the first field wraps to the last.
+                Textゾーン２補正距離.Focus()
+                e.Handled = True
+            ' Left and Right are marked handled, so the box's default processing of these keys is
+            ' suppressed.
+            Case Keys.Left
+                e.Handled = True
+            Case Keys.Right
+                e.Handled = True
+            Case Keys.Down
+                Text区画面積.Focus()
+                e.Handled = True
+        End Select
+
+
+    End Sub
+    Private Sub Text区画面積_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Text区画面積.KeyDown
+        Select Case e.KeyCode
+            Case Keys.Up
+                Text区画名称.Focus()
+                e.Handled = True
+            Case Keys.Left
+                e.Handled = True
+            Case Keys.Right
+                e.Handled = True
+            Case Keys.Down
+                Text最短距離１.Focus()
+                e.Handled = True
+        End Select
+
+    End Sub
+
+    Private Sub Text最短距離１_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Text最短距離１.KeyDown
+        Select Case e.KeyCode
+            Case Keys.Up
+                Text区画面積.Focus()
+                e.Handled = True
+            Case Keys.Left
+                e.Handled = True
+            Case Keys.Right
+                e.Handled = True
+            Case Keys.Down
+                Text最短距離２.Focus()
+                e.Handled = True
+        End Select
+
+    End Sub
+
+
+    Private Sub Text最短距離２_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Text最短距離２.KeyDown
+        Select Case e.KeyCode
+            Case Keys.Up
+                Text最短距離１.Focus()
+                e.Handled = True
+            Case Keys.Left
+                e.Handled = True
+            Case Keys.Right
+                e.Handled = True
+            Case Keys.Down
+                Textゾーン１補正種類.Focus()
+                e.Handled = True
+        End Select
+
+    End Sub
+
+    Private Sub Textゾーン１補正種類_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Textゾーン１補正種類.KeyDown
+        Select Case e.KeyCode
+            Case Keys.Up
+                Text最短距離２.Focus()
+                e.Handled = True
+            Case Keys.Left
+                e.Handled = True
+            Case Keys.Right
+                e.Handled = True
+            Case Keys.Down
+                Textゾーン１補正床倍.Focus()
+                e.Handled = True
+        End Select
+
+    End Sub
+
+
+    Private Sub Textゾーン１補正床倍_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Textゾーン１補正床倍.KeyDown
+        Select Case e.KeyCode
+            Case Keys.Up
+                Textゾーン１補正種類.Focus()
+                e.Handled = True
+            Case Keys.Left
+                e.Handled = True
+            Case Keys.Right
+                e.Handled = True
+            Case Keys.Down
+                Textゾーン１補正距離.Focus()
+                e.Handled = True
+        End Select
+
+    End Sub
+
+
+    Private Sub Textゾーン１補正距離_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Textゾーン１補正距離.KeyDown
+        Select Case e.KeyCode
+            Case Keys.Up
+                Textゾーン１補正床倍.Focus()
+                e.Handled = True
+            Case Keys.Left
+                e.Handled = True
+            Case Keys.Right
+                e.Handled = True
+            Case Keys.Down
+                Textゾーン２補正種類.Focus()
+                e.Handled = True
+        End Select
+
+    End Sub
+
+
+    Private Sub Textゾーン２補正種類_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Textゾーン２補正種類.KeyDown
+        Select Case e.KeyCode
+            Case Keys.Up
+                Textゾーン１補正距離.Focus()
+                e.Handled = True
+            Case Keys.Left
+                e.Handled = True
+            Case Keys.Right
+                e.Handled = True
+            Case Keys.Down
+                Textゾーン２補正床倍.Focus()
+                e.Handled = True
+        End Select
+
+    End Sub
+
+
+    Private Sub Textゾーン２補正床倍_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Textゾーン２補正床倍.KeyDown
+        Select Case e.KeyCode
+            Case Keys.Up
+                Textゾーン２補正種類.Focus()
+                e.Handled = True
+            Case Keys.Left
+                e.Handled = True
+            Case Keys.Right
+                e.Handled = True
+            Case Keys.Down
+                Textゾーン２補正距離.Focus()
+                e.Handled = True
+        End Select
+
+    End Sub
+
+    Private Sub Textゾーン２補正距離_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Textゾーン２補正距離.KeyDown
+        Select Case e.KeyCode
+            Case Keys.Up
+                Textゾーン２補正床倍.Focus()
+                e.Handled = True
+            Case Keys.Left
+                e.Handled = True
+            Case Keys.Right
+                e.Handled = True
+            Case Keys.Down
+                ' Down from the last field wraps to the first.
+                Text区画名称.Focus()
+                e.Handled = True
+        End Select
+
+    End Sub
+End Class
