@@ -125,7 +125,7 @@ Partial Public Class maincad
 
     End Sub
 
-    Private Sub Button制震読込_Click(sender As System.Object, e As System.EventArgs) Handles Textベタ基礎重.KeyPress, Button制震読込.Click
+    Private Sub Button制震読込_Click(sender As System.Object, e As System.EventArgs) Handles Button制震読込.Click
 
         ' Val of an empty or non-numeric entry is 0, so the load stops only when the name is empty
         ' and both values read as zero.
@@ -143,7 +143,7 @@ Partial Public Class maincad
         Text制震壁量２.Text = Format(ma.mh.KankyoSettei(362), ma.ml.җ)
     End Sub
 
-    Private Sub Button制震登録_Click(sender As System.Object, e As System.EventArgs) Handles Button制震登録.Click, Textベタ基礎立上り重量計.KeyPress
+    Private Sub Button制震登録_Click(sender As System.Object, e As System.EventArgs) Handles Button制震登録.Click
         Dim fpath As String = ""
 
         Dim fName As String = ""
@@ -187,7 +187,7 @@ Partial Public Class maincad
 
     End Sub
 
-    Private Sub Button準耐壁環境_Click(sender As System.Object, e As System.EventArgs) Handles Button準耐壁環境.Click, Textベタ基礎合計重量.KeyPress
+    Private Sub Button準耐壁環境_Click(sender As System.Object, e As System.EventArgs) Handles Button準耐壁環境.Click
         If MessageBox.Show(ma.ml.µт, ma.ml.kfm, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.No Then
             Exit Sub
         End If
@@ -274,7 +274,7 @@ Partial Public Class maincad
 
     End Sub
 
-    Private Sub 金物数量一覧ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 金物数量一覧ToolStripMenuItem.Click, Textベタ基礎採用重量.KeyPress
+    Private Sub 金物数量一覧ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 金物数量一覧ToolStripMenuItem.Click
 
 
         If ma.mh.SetugoKekkaKeisanCHK = False Then
@@ -306,7 +306,7 @@ Partial Public Class maincad
 
     End Sub
 
-    Private Sub Button接合金物一覧_Click(sender As System.Object, e As System.EventArgs) Handles Button接合金物一覧.Click, Text地耐力重量1.KeyPress
+    Private Sub Button接合金物一覧_Click(sender As System.Object, e As System.EventArgs) Handles Button接合金物一覧.Click
 
         ' Checks run in this order: unsaved changes, then an allowed file name, then the edition
         ' flag, then the framing method; the last exit shows no message.
@@ -423,7 +423,7 @@ jp3:
 
     End Sub
 
-    Private Sub フォルダ確認１ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles フォルダ確認１ToolStripMenuItem.Click, フォルダ確認２ToolStripMenuItem.Click, Text地耐力重量2.KeyPress
+    Private Sub フォルダ確認１ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles フォルダ確認１ToolStripMenuItem.Click, フォルダ確認２ToolStripMenuItem.Click
         Dim folderNo As Object
 
         folderNo = CallByName(sender, ma.ml.kff, CallType.Get)
@@ -454,7 +454,7 @@ jp3:
 
     End Sub
 
-    Private Sub 終了ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 終了ToolStripMenuItem.Click, Text地耐力重量4.KeyPress
+    Private Sub 終了ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 終了ToolStripMenuItem.Click
         Close()
 
     End Sub

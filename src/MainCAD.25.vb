@@ -244,7 +244,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Also runs on every key press in Text内壁長2.
     ''' </summary>
-    Private Sub Radio３種地盤_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Radio３種地盤.CheckedChanged, Radio２種地盤.CheckedChanged, Radio１種地盤.CheckedChanged, Text内壁長2.KeyPress
+    Private Sub Radio３種地盤_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Radio３種地盤.CheckedChanged, Radio２種地盤.CheckedChanged, Radio１種地盤.CheckedChanged
 
         Dim wks2d As Single = 0
         Dim w地盤C As Single = 0
@@ -401,7 +401,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Also runs on every key press in Text内壁開口率2.
     ''' </summary>
-    Private Sub 重い屋根建物_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Radio非常重い屋根建物.CheckedChanged, Radio重い屋根建物.CheckedChanged, Radio軽い屋根建物.CheckedChanged, Text内壁開口率2.KeyPress
+    Private Sub 重い屋根建物_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Radio非常重い屋根建物.CheckedChanged, Radio重い屋根建物.CheckedChanged, Radio軽い屋根建物.CheckedChanged
 
         mh.GaiyoSetteiCHK = True
         If Radio軽い屋根建物.Checked = True Then

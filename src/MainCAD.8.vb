@@ -12,7 +12,7 @@ Partial Public Class maincad
     ''' Runs when the window closes. Declining the prompt cancels the close; otherwise the instance
     ''' count, settings and lock file are handled before auxiliary windows close.
     ''' </summary>
-    Private Sub maincad_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing, Text壁仕倍率２.KeyPress, Text壁仕要素１.KeyDown, sub_bord.MouseWheel
+    Private Sub maincad_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
 
         Dim idx As Integer
         Dim proc As Process

@@ -10,7 +10,7 @@ Partial Public Class maincad
     ''' Keeps this box to the characters allowed by the rule below. Enter is consumed and focus
     ''' stays in this box.
     ''' </summary>
-    Private Sub Text簡２床長積載_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles 単柱全削除ToolStripMenuItem.Click, 通し柱全削除ToolStripMenuItem.Click, 出隅柱全削除ToolStripMenuItem.Click, 入力接合金物削除ToolStripMenuItem.Click, Text簡２床長積載.KeyPress
+    Private Sub Text簡２床長積載_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡２床長積載.KeyPress
         ' Enter is marked handled so the TextBox never receives it as a typed character.
         If e.KeyChar = ControlChars.Cr Then
             ' Focus goes back to this same box, so pressing Enter never moves on to another
@@ -30,7 +30,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Same Enter handling and character rule as Text簡２床長積載_KeyPress.
     ''' </summary>
-    Private Sub Text簡２床長荷重計_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles 梁全削除ToolStripMenuItem.Click, Text簡２床長荷重計.KeyPress
+    Private Sub Text簡２床長荷重計_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡２床長荷重計.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡２床長荷重計.Focus()
             e.Handled = True
@@ -42,7 +42,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Same Enter handling and character rule as Text簡２床長積載_KeyPress.
     ''' </summary>
-    Private Sub Text簡２床地積載_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Ｘ方向Ｙ軸通り芯全削除ToolStripMenuItem.Click, Ｙ方向Ｘ軸通り芯全削除ToolStripMenuItem.Click, 両方向通り芯全削除ToolStripMenuItem.Click, Text簡２床地積載.KeyPress
+    Private Sub Text簡２床地積載_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡２床地積載.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡２床地積載.Focus()
             e.Handled = True
@@ -54,7 +54,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Same Enter handling and character rule as Text簡２床長積載_KeyPress.
     ''' </summary>
-    Private Sub Text簡２床地荷重計_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles 通芯任意一括ToolStripMenuItem.Click, Text簡２床地荷重計.KeyPress
+    Private Sub Text簡２床地荷重計_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡２床地荷重計.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡２床地荷重計.Focus()
             e.Handled = True
@@ -66,7 +66,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Same Enter handling and character rule as Text簡２床長積載_KeyPress.
     ''' </summary>
-    Private Sub Text簡１小屋面積2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles 通芯座標一括ToolStripMenuItem.Click, Text簡１小屋面積2.KeyPress
+    Private Sub Text簡１小屋面積2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡１小屋面積2.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡１小屋面積2.Focus()
             e.Handled = True
@@ -78,7 +78,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Same Enter handling and character rule as Text簡２床長積載_KeyPress.
     ''' </summary>
-    Private Sub Text簡１小屋荷重2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles 耐力壁線設定ToolStripMenuItem.Click, Text簡１小屋荷重2.KeyPress
+    Private Sub Text簡１小屋荷重2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡１小屋荷重2.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡１小屋荷重2.Focus()
             e.Handled = True
@@ -90,7 +90,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Same Enter handling and character rule as Text簡２床長積載_KeyPress.
     ''' </summary>
-    Private Sub Text簡２バ面積_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles 床区画一括作成ToolStripMenuItem.Click, Text簡２バ面積.KeyPress
+    Private Sub Text簡２バ面積_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡２バ面積.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡２バ面積.Focus()
             e.Handled = True
@@ -102,7 +102,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Same Enter handling and character rule as Text簡２床長積載_KeyPress.
     ''' </summary>
-    Private Sub Text簡２バ荷重_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles 床剛性全削除ToolStripMenuItem.Click, 火打全削除ToolStripMenuItem.Click, Text簡２バ荷重.KeyPress
+    Private Sub Text簡２バ荷重_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡２バ荷重.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡２バ荷重.Focus()
             e.Handled = True
@@ -114,7 +114,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Same Enter handling and character rule as Text簡２床長積載_KeyPress.
     ''' </summary>
-    Private Sub Text簡２バ長積載_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles 火打一括変換ToolStripMenuItem.Click, Text簡２バ長積載.KeyPress
+    Private Sub Text簡２バ長積載_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡２バ長積載.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡２バ長積載.Focus()
             e.Handled = True
@@ -126,7 +126,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Same Enter handling and character rule as Text簡２床長積載_KeyPress.
     ''' </summary>
-    Private Sub Text簡２バ積雪荷重1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles 表示座標範囲外削除ToolStripMenuItem.Click, Text簡２バ積雪荷重1.KeyPress
+    Private Sub Text簡２バ積雪荷重1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡２バ積雪荷重1.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡２バ積雪荷重1.Focus()
             e.Handled = True
@@ -138,7 +138,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Same Enter handling and character rule as Text簡２床長積載_KeyPress.
     ''' </summary>
-    Private Sub Text簡２バ長積荷重計_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles 表示座標範囲線削除ToolStripMenuItem.Click, Text簡２バ長積荷重計.KeyPress
+    Private Sub Text簡２バ長積荷重計_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡２バ長積荷重計.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡２バ長積荷重計.Focus()
             e.Handled = True
@@ -150,7 +150,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Same Enter handling and character rule as Text簡２床長積載_KeyPress.
     ''' </summary>
-    Private Sub Text簡２バ積雪量_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles 室名リストの修正ToolStripMenuItem.Click, Text簡２バ積雪量.KeyPress
+    Private Sub Text簡２バ積雪量_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡２バ積雪量.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡２バ積雪量.Focus()
             e.Handled = True
@@ -162,7 +162,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Same Enter handling and character rule as Text簡２床長積載_KeyPress.
     ''' </summary>
-    Private Sub Text簡２バ地積載_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Button部屋名編集戻る.Click, Button部屋名編集設定.Click, Text簡２バ地積載.KeyPress
+    Private Sub Text簡２バ地積載_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡２バ地積載.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡２バ地積載.Focus()
             e.Handled = True
@@ -174,7 +174,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Same Enter handling and character rule as Text簡２床長積載_KeyPress.
     ''' </summary>
-    Private Sub Text簡２バ積雪荷重2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Ｌ１１０ToolStripMenuItem.Click, Ｌ１１２ToolStripMenuItem.Click, Text簡２バ積雪荷重2.KeyPress
+    Private Sub Text簡２バ積雪荷重2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡２バ積雪荷重2.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡２バ積雪荷重2.Focus()
             e.Handled = True
@@ -186,7 +186,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Same Enter handling and character rule as Text簡２床長積載_KeyPress.
     ''' </summary>
-    Private Sub Text簡２バ地積荷重計_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles 土塗壁倍率を１０以上ToolStripMenuItem.Click, Text簡２バ地積荷重計.KeyPress
+    Private Sub Text簡２バ地積荷重計_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡２バ地積荷重計.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡２バ地積荷重計.Focus()
             e.Handled = True
@@ -198,7 +198,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Same Enter handling and character rule as Text簡２床長積載_KeyPress.
     ''' </summary>
-    Private Sub Text簡１屋根荷重_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles 壁倍率05を土塗壁ToolStripMenuItem.Click, Text簡１屋根荷重.KeyPress
+    Private Sub Text簡１屋根荷重_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡１屋根荷重.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡１屋根荷重.Focus()
             e.Handled = True
@@ -210,7 +210,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Same Enter handling and character rule as Text簡２床長積載_KeyPress.
     ''' </summary>
-    Private Sub Text簡１太陽荷重_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles 入力内容一覧ToolStripMenuItem.Click, Text簡１太陽荷重.KeyPress
+    Private Sub Text簡１太陽荷重_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡１太陽荷重.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡１太陽荷重.Focus()
             e.Handled = True
@@ -222,7 +222,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Same Enter handling and character rule as Text簡２床長積載_KeyPress.
     ''' </summary>
-    Private Sub Text簡１断熱荷重_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles 環境設定内容ToolStripMenuItem.Click, 任意軸名ToolStripMenuItem.Click, デフォルトToolStripMenuItem.Click, Text簡１断熱荷重.KeyPress
+    Private Sub Text簡１断熱荷重_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡１断熱荷重.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡１断熱荷重.Focus()
             e.Handled = True
@@ -234,7 +234,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Same Enter handling and character rule as Text簡２床長積載_KeyPress.
     ''' </summary>
-    Private Sub Text簡１積雪荷重_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles 補助線表示ToolStripMenuItem.Click, Text簡１積雪荷重.KeyPress
+    Private Sub Text簡１積雪荷重_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡１積雪荷重.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡１積雪荷重.Focus()
             e.Handled = True
@@ -246,7 +246,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Same Enter handling and character rule as Text簡２床長積載_KeyPress.
     ''' </summary>
-    Private Sub Text簡１積雪量_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles グリッド表示ToolStripMenuItem.Click, Text簡１積雪量.KeyPress
+    Private Sub Text簡１積雪量_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡１積雪量.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡１積雪量.Focus()
             e.Handled = True
@@ -258,7 +258,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Same Enter handling and character rule as Text簡２床長積載_KeyPress.
     ''' </summary>
-    Private Sub Text簡１荷重合計_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles 部屋名表示ToolStripMenuItem.Click, Text簡１荷重合計.KeyPress
+    Private Sub Text簡１荷重合計_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡１荷重合計.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡１荷重合計.Focus()
             e.Handled = True
@@ -270,7 +270,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Same Enter handling and character rule as Text簡２床長積載_KeyPress.
     ''' </summary>
-    Private Sub Text簡１屋根面積_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡１屋根面積.KeyPress, 準耐壁倍率ToolStripMenuItem.Click
+    Private Sub Text簡１屋根面積_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡１屋根面積.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡１屋根面積.Focus()
             e.Handled = True
@@ -282,7 +282,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Same Enter handling and character rule as Text簡２床長積載_KeyPress.
     ''' </summary>
-    Private Sub Text簡１小屋面積_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles 標準壁表示ToolStripMenuItem.Click, 斜め壁表示ToolStripMenuItem.Click, Text簡１小屋面積.KeyPress
+    Private Sub Text簡１小屋面積_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡１小屋面積.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡１小屋面積.Focus()
             e.Handled = True
@@ -294,7 +294,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Same Enter handling and character rule as Text簡２床長積載_KeyPress.
     ''' </summary>
-    Private Sub Text簡１小屋荷重_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles 筋かい方向表示ToolStripMenuItem.Click, Text簡１小屋荷重.KeyPress
+    Private Sub Text簡１小屋荷重_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡１小屋荷重.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡１小屋荷重.Focus()
             e.Handled = True
@@ -306,7 +306,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Same Enter handling and character rule as Text簡２床長積載_KeyPress.
     ''' </summary>
-    Private Sub Text簡１小屋長積載_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles 仕様番号表示ToolStripMenuItem.Click, Text簡１小屋長積載.KeyPress
+    Private Sub Text簡１小屋長積載_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡１小屋長積載.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡１小屋長積載.Focus()
             e.Handled = True
@@ -318,7 +318,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Same Enter handling and character rule as Text簡２床長積載_KeyPress.
     ''' </summary>
-    Private Sub Text簡１小屋地積載_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles 耐力壁仕様一覧ToolStripMenuItem.Click, Text簡１小屋地積載.KeyPress
+    Private Sub Text簡１小屋地積載_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡１小屋地積載.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡１小屋地積載.Focus()
             e.Handled = True
@@ -330,7 +330,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Same Enter handling and character rule as Text簡２床長積載_KeyPress.
     ''' </summary>
-    Private Sub Text簡１小屋長荷重計_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡１小屋長荷重計.KeyPress, 階高変更低減一覧ToolStripMenuItem.Click
+    Private Sub Text簡１小屋長荷重計_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡１小屋長荷重計.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡１小屋長荷重計.Focus()
             e.Handled = True
@@ -342,7 +342,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Same Enter handling and character rule as Text簡２床長積載_KeyPress.
     ''' </summary>
-    Private Sub Text簡１小屋地荷重計_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles 耐力壁配置確認ToolStripMenuItem.Click, Text簡１小屋地荷重計.KeyPress
+    Private Sub Text簡１小屋地荷重計_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡１小屋地荷重計.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡１小屋地荷重計.Focus()
             e.Handled = True

@@ -1,7 +1,7 @@
 Partial Public Class SetugoKekka
     Inherits System.Windows.Forms.Form
 
-    Private Sub l()
+    Private Sub I()
         Dim xhanni As Integer
         Dim setugoari As Integer
         Dim yhanni As Integer

@@ -3,7 +3,7 @@ Partial Public Class SetugoKekka
 
 
     '縦ラインセット
-    Private Sub L()
+    Private Sub o()
         Dim i, j, k As Integer
         Dim NendoM1, NendoM2 As Object
         Dim Setugo As String = ""

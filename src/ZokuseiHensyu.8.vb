@@ -78,7 +78,7 @@ Partial Public Class zokuseihensyu
     ''' checks override earlier ones. The 火打金 buttons give 0-2 and the 火打木 buttons give 3-5, written
     ''' to column 9 of type-12 lines whose column 8 equals mh.Kaisu.
     ''' </summary>
-    Private Sub kan() Handles Text合成ゾーン２４距離.KeyPress
+    Private Sub kan()
         Dim x As Integer
         Dim flg As Integer = 0
         If mh.LineCount = 0 Then Exit Sub

@@ -11,7 +11,7 @@ Partial Public Class betakiso
     ''' This one handler also runs on FormClosing and on every PrintPage, so everything below is
     ''' repeated at close and for each printed page, not only at load.
     ''' </summary>
-    Private Sub 基礎_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load, Me.FormClosing, PrintDocument1.PrintPage
+    Private Sub 基礎_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim partSum As Single = 0
         Dim total As Single = 0
         Me.Width = 900

@@ -13,11 +13,9 @@ Partial Public Class betakiso
     ''' Draws one report page per PrintPage call. bip is the section index and picks the Case. bix
     ''' counts sheets within a section that spans several calls. After drawing a page the handler
     ''' returns at once with HasMorePages set. When no later tick box is on, the counters are reset
-    ''' and HasMorePages is False. The Handles clause also attaches this routine to the form's Load
-    ''' and FormClosing events.
+    ''' and HasMorePages is False.
     ''' </summary>
-    Private Sub BetaKisoPrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) _
-        Handles MyBase.Load, Me.FormClosing, PrintDocument1.PrintPage
+    Private Sub BetaKisoPrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
 
 
         Dim i As Integer = 0

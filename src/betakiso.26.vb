@@ -5,7 +5,7 @@ Partial Public Class betakiso
     ''' 室内側基礎梁印刷用
     ''' </summary>
     ''' <param name="g1">グラフィック</param>
-    Private Sub printbuiltin(ByVal g1 As System.Drawing.Graphics) Handles Radio基礎梁支持1.CheckedChanged, Radio基礎梁支持3.CheckedChanged, Radio基礎梁支持2.CheckedChanged, Radio基礎梁支持4.CheckedChanged
+    Private Sub printbuiltin(ByVal g1 As System.Drawing.Graphics)
         ' Draws the foundation beam table onto g1 as one page: the header, a watermark, an
         ' optional page number, then blocks of two beams until the data runs out. Rows come from
         ' kijyun_kiso_teima, starting at r1ymd.

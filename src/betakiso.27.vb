@@ -7,7 +7,7 @@ Partial Public Class betakiso
     ''' returning it sets biz and bix for the next call, and it always advances the shared page
     ''' counter.
     ''' </summary>
-    Private Sub DrawBetaKisoPage(ByVal g As System.Drawing.Graphics) Handles Radio基礎梁状態A.CheckedChanged, Radio基礎梁状態B.CheckedChanged, Radio基礎梁状態C.CheckedChanged, Radio基礎梁状態D.CheckedChanged, Radio基礎梁状態E.CheckedChanged, Radio基礎梁状態F.CheckedChanged
+    Private Sub DrawBetaKisoPage(ByVal g As System.Drawing.Graphics)
         Dim y As Single
         y = 0.0F
         Dim yTop, yRow, yCol, ySub, yNote As Single

@@ -11,7 +11,7 @@ Partial Public Class betakiso
     ''' Sub are reached only by GoTo and jump back according to xCnt. Each label and its return jump
     ''' must stay paired.
     ''' </summary>
-    Private Sub Radio水平建物形式1_CheckedChanged(ByVal グラフィック As System.Drawing.Graphics) Handles Radio水平建物形式2.CheckedChanged, Radio水平建物形式1.CheckedChanged
+    Private Sub Radio水平建物形式1_CheckedChanged(ByVal グラフィック As System.Drawing.Graphics)
         Dim フォント As Font
         Dim i As Integer
         Dim lxs As Single

@@ -24,7 +24,7 @@ Partial Public Class betakiso
     ''' bjn is 0 for state A and 1 to 5 for states B to F.
     ''' </summary>
     Dim bjn As Integer
-    Private Sub betakiso_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.Load, Me.FormClosing, PrintDocument1.PrintPage
+    Private Sub betakiso_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Const PreCaption As String = "情報を追加しない場合、ベタ基礎登録は解除されます"
 
         ' When AP終了Chk is set, the form closes with no prompt and maincad's menu, toolbar and tabs

@@ -13,7 +13,7 @@ Partial Public Class betakiso
     ''' mm wide table. Moving a divider means moving the text offsets that sit between the dividers
     ''' as well.
     ''' </summary>
-    Private Sub ベタ基礎荷重表印刷(ByVal 陸 As System.Drawing.Graphics) Handles Radio水平階数1.CheckedChanged, Radio水平階数2.CheckedChanged
+    Private Sub ベタ基礎荷重表印刷(ByVal 陸 As System.Drawing.Graphics)
 
         ' tate1 is the cursor. tate2 marks the top of a column-header band, where the vertical
         ' dividers start. tate3 marks the top of a block, where the side frame starts. tate4,

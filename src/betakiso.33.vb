@@ -67,7 +67,7 @@ Partial Public Class betakiso
     Private Sub Textスラブ断面三_TextChanged(ByVal ak As Object, ByVal al As System.EventArgs) Handles Textスラブ断面短辺長.TextChanged, Textスラブ断面長辺長.TextChanged, Textスラブ断面厚.TextChanged
         If bif = False Then szw()
     End Sub
-    Private Sub Textスラブ断面Wh_TextChanged(ByVal ak As Object, ByVal al As System.EventArgs) Handles Text係数My2.TextChanged, Text係数My1.TextChanged, Text係数Mx2.TextChanged, Text係数Mx1.TextChanged, Textスラブ断面WL.TextChanged, Textスラブ断面Wh.TextChanged
+    Private Sub Text係数_TextChanged(ByVal ak As Object, ByVal al As System.EventArgs) Handles Text係数My2.TextChanged, Text係数My1.TextChanged, Text係数Mx2.TextChanged, Text係数Mx1.TextChanged, Textスラブ断面WL.TextChanged, Textスラブ断面Wh.TextChanged
         If bif = False Then szy()
     End Sub
     Private Sub Comboスラブ断面鉄筋強度_SelectedIndexChanged(ByVal ak As Object, ByVal al As System.EventArgs) Handles Comboスラブ断面鉄筋強度.SelectedIndexChanged, Comboスラブ断面Fc.SelectedIndexChanged

@@ -5,7 +5,7 @@ Imports Microsoft.VisualBasic.PowerPacks
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 
-    Private Sub Print_Syoring(ByVal Grap As Graphics) Handles MyBase.Load
+    Private Sub Print_Syoring(ByVal Grap As Graphics)
 
         Dim font As Font
         Dim f_size As Single

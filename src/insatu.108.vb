@@ -8,7 +8,7 @@ Partial Public Class insatu
     Private bre As Boolean
     Private bul As Boolean
 
-    Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument2.PrintPage
+    Private Sub PrintDocument1_PrintPage_1(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument2.PrintPage
         Dim printPrevCtl As ToolStrip
         ' The print button is disabled again on every page so it stays off while the preview
         ' renders.
@@ -81,7 +81,7 @@ ERR0:
         MessageBox.Show(sErrmsg, TDB, MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
     End Sub
 
-    Private Sub PrintDocument2_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles Me.FormClosing, PrintDocument3.PrintPage
+    Private Sub PrintDocument2_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument3.PrintPage
         Dim printPrevCtl As ToolStrip
         printPrevCtl = TryCast(PrintPreviewDialog1.Controls(pNewName(0)), ToolStrip)
         If Not (printPrevCtl Is Nothing) Then

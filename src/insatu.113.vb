@@ -18,7 +18,7 @@ Partial Public Class insatu
     ''' Draws the whole page on g, with PLeft and PTop as the origin and the table 180 units wide,
     ''' in whatever units g is set to.
     ''' </summary>
-    Private Sub bvv(ByVal g As Graphics) Handles Check14床面積.CheckedChanged
+    Private Sub bvv(ByVal g As Graphics)
         Dim fnt As Font
         Dim i As Integer
         Dim fontSize As Single

@@ -8,7 +8,7 @@ Partial Public Class insatu
 ''' lines, the grey watermark and the page number. All positions below depend on PLeft and PTop
 ''' being set first.
 ''' </summary>
-Private Sub bvw(ByVal g As Graphics) Handles Check日付印刷.CheckedChanged
+Private Sub bvw(ByVal g As Graphics)
         Dim fnt As System.Drawing.Font
         Dim fontSize As Single
         Dim brush As Drawing.SolidBrush
@@ -257,7 +257,7 @@ Private Sub bwn(ByVal sender As Object, ByVal e As System.EventArgs) Handles Che
 ''' No PageUnit is set here, so the x=105 and PTop+90 position matches bvw's layout only when g
 ''' already uses millimetres.
 ''' </summary>
-Private Sub bvx(ByVal g As Graphics) Handles Check平面図金物.CheckedChanged, CheckＮ値表示.CheckedChanged, Check壁倍率表示.CheckedChanged, Check金物数量.CheckedChanged, Check金物一覧表.CheckedChanged, Check性能室名表示.CheckedChanged, Check性能階高表示.CheckedChanged
+Private Sub bvx(ByVal g As Graphics)
         Dim fnt As System.Drawing.Font
         Dim fontSize As Single
         Dim brush As Drawing.SolidBrush

@@ -3,7 +3,7 @@ Imports Microsoft.VisualBasic.CompilerServices
 Partial Public Class insatu
     Inherits Form
 
-    Private Sub bwb(aa As System.Drawing.Graphics) Handles Check壁直下率.CheckedChanged, Check隅角部.CheckedChanged, Check筋かい表示.CheckedChanged
+    Private Sub bwb(aa As System.Drawing.Graphics)
         Dim sp As New System.Drawing.StringFormat
 
         Dim GRAPHPEN As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
@@ -30,7 +30,7 @@ Partial Public Class insatu
         aa.DrawString(btv, mojifont, Brushes.Black, PX, PY)
     End Sub
 
-    Private Sub bwc(aa As System.Drawing.Graphics) Handles Checkページ印刷.CheckedChanged
+    Private Sub bwc(aa As System.Drawing.Graphics)
         Dim sp As New System.Drawing.StringFormat
         Dim GRAPHPEN As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim GRAPHBRS As New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))

@@ -1,7 +1,7 @@
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 
-    Private Sub bwd(gr As System.Drawing.Graphics) Handles Check平面図Ａ３.CheckedChanged
+    Private Sub bwd(gr As System.Drawing.Graphics)
         Dim coords() As Single
         Dim labelFont As Font
         Dim gridPos As Single
@@ -176,7 +176,7 @@ Partial Public Class insatu
             End If
         Next
     End Sub
-    Private Sub bwe(gr As System.Drawing.Graphics) Handles Check給紙方法.CheckedChanged
+    Private Sub bwe(gr As System.Drawing.Graphics)
         ' This undoes bwd's transform in reverse order. It needs the same brh, bps and bpt that
         ' bwd used.
         gr.ScaleTransform(1 / brh, -1 / brh)

@@ -6,7 +6,7 @@ Partial Public Class insatu
     ''' and type-500 areas of floor bpn. Names are in grey at a fixed size of 800. All text is drawn
     ''' in an upside-down coordinate space so that it reads upright.
     ''' </summary>
-    Private Sub bwk(ByVal aa As System.Drawing.Graphics) Handles Check補足説明.CheckedChanged, Check壁量計算.CheckedChanged, Check立面図.CheckedChanged, Check設計概要.CheckedChanged, Check表紙.CheckedChanged
+    Private Sub bwk(ByVal aa As System.Drawing.Graphics)
         Dim L, i As Integer  '作画用補助変数
         Dim Lx(4), Mx(3), My(3) As Integer
 

@@ -3,7 +3,7 @@ Partial Public Class insatu
 
     Private Sub bwm( _
           ByVal gr As System.Drawing.Graphics _
-          ) Handles Check目次印刷.CheckedChanged
+          )
 
         Dim weight, area, work1, work2, work3 As Single
 

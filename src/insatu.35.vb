@@ -21,7 +21,7 @@ Partial Public Class insatu
     ''' This also writes ma.mh.PLeft and ma.mh.PTop and advances pageCounter, so it must run exactly
     ''' once per printed page.
     ''' </summary>
-    Private Sub DrawPageHeader(ByVal g As Drawing.Graphics)
+    Private Sub DrawPageHeader2(ByVal g As Drawing.Graphics)
 
         Dim Pen1 As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim FontBrush As New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))

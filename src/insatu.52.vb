@@ -13,7 +13,7 @@ Partial Public Class insatu
     Dim Fudanme1 As String
     Dim 建物名 As String
 
-    Private Sub DrawPageHeader(ByVal g As Graphics)
+    Private Sub DrawPageHeader3(ByVal g As Graphics)
         Dim fnt As Font
         Dim fsize As Single
         Dim brsh As SolidBrush

@@ -28,7 +28,7 @@ Partial Public Class insatu
         End If
     End Sub
 
-    Private Sub PrintPageTitle(ByVal g As System.Drawing.Graphics)
+    Private Sub PrintPageTitle2(ByVal g As System.Drawing.Graphics)
         Dim Font As System.Drawing.Font
         Dim FontSize As Single
         Dim pn As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))

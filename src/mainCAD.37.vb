@@ -7,7 +7,7 @@ Partial Public Class maincad
     ''' </summary>
     Dim BtnPttＮo As Object
 
-    Private Sub Button35_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button壁仕様設定.Click, Button壁仕様戻る.Click, Button壁仕様クリア.Click, Textベタ基礎内立長.KeyPress
+    Private Sub Button35_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button壁仕様設定.Click, Button壁仕様戻る.Click, Button壁仕様クリア.Click
 
         If sender.Tag = 1 Then
             ' And binds tighter than Or, so row 1 fails when exactly one side is filled: an
@@ -82,7 +82,7 @@ Partial Public Class maincad
 
     End Sub
 
-    Private Sub Button壁仕複写追加_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button壁番号複写.Click, Button壁番号戻る.Click, Textベタ基礎面.KeyPress
+    Private Sub Button壁仕複写追加_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button壁番号複写.Click, Button壁番号戻る.Click
 
         Dim str As String = ""
 
@@ -168,7 +168,7 @@ Partial Public Class maincad
 
     End Sub
 
-    Private Sub Check筋かい切替_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check筋かい切替.CheckedChanged, Textベタ基礎コン重.KeyPress
+    Private Sub Check筋かい切替_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check筋かい切替.CheckedChanged
         ' Turning bracing on gives row 3's slot to the bracing rating: row 3 is cleared and
         ' locked, and Label壁仕倍率４ shows the rating.
         If Check筋かい切替.Checked = True Then
@@ -195,7 +195,7 @@ Partial Public Class maincad
 
     End Sub
 
-    Private Sub Radio壁仕筋なし_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio壁仕筋なし.CheckedChanged, Radio壁仕筋45.CheckedChanged, Radio壁仕筋902.CheckedChanged, Radio壁仕筋452.CheckedChanged, Radio壁仕筋30.CheckedChanged, Radio壁仕筋302.CheckedChanged, Radio壁仕筋90.CheckedChanged, Textベタ基礎外立重.KeyPress
+    Private Sub Radio壁仕筋なし_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio壁仕筋なし.CheckedChanged, Radio壁仕筋45.CheckedChanged, Radio壁仕筋902.CheckedChanged, Radio壁仕筋452.CheckedChanged, Radio壁仕筋30.CheckedChanged, Radio壁仕筋302.CheckedChanged, Radio壁仕筋90.CheckedChanged
         If Radio壁仕筋なし.Checked Then
             Label壁仕倍率４.Text = kabeshiyou1
         ElseIf Radio壁仕筋30.Checked Then
@@ -220,9 +220,7 @@ Partial Public Class maincad
     ''' Raised for both the radio that loses the check and the one that gains it, so the last call
     ''' sees the final state.
     ''' </summary>
-    Private Sub 特殊壁Radio_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio仕様特壁D.CheckedChanged, Radio仕様特壁C.CheckedChanged, Radio仕様特壁B.CheckedChanged, Radio仕様特壁A.CheckedChanged, Radio仕様特壁F.CheckedChanged, Radio仕様特壁E.CheckedChanged, Radio仕様特壁G.CheckedChanged, Radio仕様特壁H.CheckedChanged, Radio仕様特壁K.CheckedChanged, _
-    Radio仕様特壁J.CheckedChanged, Radio仕様特壁I.CheckedChanged, Radio仕様特壁N.CheckedChanged, Radio仕様特壁M.CheckedChanged, Radio仕様特壁L.CheckedChanged, Radio仕様特壁O.CheckedChanged, Radio仕様特壁T.CheckedChanged, Radio仕様特壁S.CheckedChanged, Radio仕様特壁R.CheckedChanged, Radio仕様特壁Q.CheckedChanged, Radio仕様特壁P.CheckedChanged, _
-    Textベタ基礎外立重下.KeyPress
+    Private Sub 特殊壁Radio_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio仕様特壁D.CheckedChanged, Radio仕様特壁C.CheckedChanged, Radio仕様特壁B.CheckedChanged, Radio仕様特壁A.CheckedChanged, Radio仕様特壁F.CheckedChanged, Radio仕様特壁E.CheckedChanged, Radio仕様特壁G.CheckedChanged, Radio仕様特壁H.CheckedChanged, Radio仕様特壁K.CheckedChanged, Radio仕様特壁J.CheckedChanged, Radio仕様特壁I.CheckedChanged, Radio仕様特壁N.CheckedChanged, Radio仕様特壁M.CheckedChanged, Radio仕様特壁L.CheckedChanged, Radio仕様特壁O.CheckedChanged, Radio仕様特壁T.CheckedChanged, Radio仕様特壁S.CheckedChanged, Radio仕様特壁R.CheckedChanged, Radio仕様特壁Q.CheckedChanged, Radio仕様特壁P.CheckedChanged
 
         ' Every button is reset first so that only the checked one keeps the Popup style.
         Radio仕様特壁A.FlatStyle = FlatStyle.Standard
@@ -311,7 +309,7 @@ Partial Public Class maincad
 
     End Sub
 
-    Private Sub 設計者選択Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button設計者選択.Click, Textベタ基礎内立重.KeyPress
+    Private Sub 設計者選択Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button設計者選択.Click
         SekeiFormChk = False
         ' Show is modeless and returns at once, and nothing in this handler enables the form
         ' again.

@@ -219,9 +219,7 @@ Partial Public Class maincad
     ''' being checked. The Exit Sub in each case stops the cleared one after the common reset. A
     ''' KeyPress on Text外壁開口面積2 also comes here.
     ''' </summary>
-    Private Sub RadioButtonグリッド_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles RadioButtonグリッド.CheckedChanged _
-            , RadioButtonフリー.CheckedChanged, RadioButton中点.CheckedChanged, RadioButton直角点.CheckedChanged _
-            , RadioButton線上点.CheckedChanged, RadioButton交点.CheckedChanged, RadioButton端点.CheckedChanged, Text外壁開口面積2.KeyPress
+    Private Sub RadioButtonグリッド_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles RadioButtonグリッド.CheckedChanged, RadioButtonフリー.CheckedChanged, RadioButton中点.CheckedChanged, RadioButton直角点.CheckedChanged, RadioButton線上点.CheckedChanged, RadioButton交点.CheckedChanged, RadioButton端点.CheckedChanged
         RadioButtonグリッド.FlatStyle = FlatStyle.Standard
         RadioButtonフリー.FlatStyle = FlatStyle.Standard
         RadioButton端点.FlatStyle = FlatStyle.Standard
@@ -306,8 +304,7 @@ Partial Public Class maincad
     ''' This handler always redraws, whatever mh.GRIDONCHK holds. mh.GridBunkatu takes the division
     ''' count itself, e.g. 6 for six divisions.
     ''' </summary>
-    Private Sub RadioButton２分割_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles RadioButton２分割.CheckedChanged, RadioButton３分割.CheckedChanged _
-            , RadioButton４分割.CheckedChanged, RadioButton６分割.CheckedChanged, Text外壁面積2.KeyPress
+    Private Sub RadioButton２分割_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles RadioButton２分割.CheckedChanged, RadioButton３分割.CheckedChanged, RadioButton４分割.CheckedChanged, RadioButton６分割.CheckedChanged
         RadioButton２分割.FlatStyle = FlatStyle.Standard
         RadioButton３分割.FlatStyle = FlatStyle.Standard
         RadioButton４分割.FlatStyle = FlatStyle.Standard
@@ -338,8 +335,7 @@ Partial Public Class maincad
         main_bord.Focus()
     End Sub
 
-    Private Sub RadioButton下階_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles RadioButton下階.CheckedChanged, RadioButton当階.CheckedChanged _
-            , RadioButton上階.CheckedChanged, Text外壁重量2.KeyPress
+    Private Sub RadioButton下階_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles RadioButton下階.CheckedChanged, RadioButton当階.CheckedChanged, RadioButton上階.CheckedChanged
         RadioButton下階.FlatStyle = FlatStyle.Standard
         RadioButton当階.FlatStyle = FlatStyle.Standard
         RadioButton上階.FlatStyle = FlatStyle.Standard
@@ -395,7 +391,7 @@ Partial Public Class maincad
     ''' CheckedChanged handler, then 3 here. Clicking a button that is already checked raises only
     ''' Click, so repeated clicks keep stepping. A KeyPress on Text外壁採用重量2 also lands here.
     ''' </summary>
-    Private Sub RadioButton上階_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles RadioButton下階.Click, RadioButton上階.Click, Text外壁採用重量2.KeyPress
+    Private Sub RadioButton上階_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles RadioButton下階.Click, RadioButton上階.Click
         If mh.WorkSentakuSyile = 20 Then
             If CallByName(eventSender, ml.kff, CallType.Get) = 95 Then     '下階
                 ' Repeated 下階 clicks count up and wrap from 9. With Kaidate = 0 the cycle is 3..8,

@@ -13,7 +13,7 @@ Partial Public Class maincad
     ''' 22. Views 15, 19 and 25 are complete after the first Select. Every sender, including the
     ''' text box whose KeyPress is wired here, must expose that property, or CallByName throws.
     ''' </summary>
-    Private Sub ToolStrip概要_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStrip概要.Click, ToolStrip１階.Click, ToolStrip２階.Click, ToolStrip３階.Click, ToolStripＲ階.Click, ToolStrip計算結果.Click, ToolStripＸ方向軸組.Click, ToolStripＹ方向軸組.Click, ToolStrip斜め軸組.Click, Text内壁仕上重量21.KeyPress
+    Private Sub ToolStrip概要_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStrip概要.Click, ToolStrip１階.Click, ToolStrip２階.Click, ToolStrip３階.Click, ToolStripＲ階.Click, ToolStrip計算結果.Click, ToolStripＸ方向軸組.Click, ToolStripＹ方向軸組.Click, ToolStrip斜め軸組.Click
         ' While jiPH is above zero the click is ignored, before any check mark or image is
         ' touched.
         If jiPH > 0 Then Exit Sub

@@ -15,7 +15,7 @@ Partial Public Class maincad
     ''' unclosed rooms, then optionally removes rooms whose floor duplicates another, redraws, and
     ''' reports the counts.
     ''' </summary>
-    Private Sub 部屋整理ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 部屋整理ToolStripMenuItem.Click, Text簡ベタ基礎内立長.KeyPress
+    Private Sub 部屋整理ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 部屋整理ToolStripMenuItem.Click
         Dim i As Object
         Dim j, k, m, ksu As Integer
         Dim kkaisu As Integer

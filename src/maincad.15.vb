@@ -4,7 +4,7 @@ Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
     'メインタブ-表示-拡大縮小
-    Private Sub ToolStrip標準_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStrip開く.Click, ToolStrip再表示.Click, ToolStrip戻る.Click, ToolStrip標準.Click, ToolStrip拡大１.Click, ToolStrip縮小.Click, ToolStrip拡大２.Click, ToolStrip上移動.Click, ToolStrip下移動.Click, ToolStrip左移動.Click, ToolStrip右移動.Click, Text内壁仕上重量22.KeyPress
+    Private Sub ToolStrip標準_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStrip開く.Click, ToolStrip再表示.Click, ToolStrip戻る.Click, ToolStrip標準.Click, ToolStrip拡大１.Click, ToolStrip縮小.Click, ToolStrip拡大２.Click, ToolStrip上移動.Click, ToolStrip下移動.Click, ToolStrip左移動.Click, ToolStrip右移動.Click
         ' 始点X and 始点Y turn ptStart from board pixels back into plan units using the old factor and
         ' the old ioe and iof. This must run before any case changes scaleFactor, because the zoom
         ' cases map the same plan point back with the new factor. For example, factor 0.02,

@@ -7,7 +7,7 @@ Partial Public Class maincad
     Dim inx As Integer
     Dim ipu As Boolean
 
-    Private Sub maincad_SplitMouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove, Text壁仕倍率１.KeyDown, Text壁仕要素１.KeyPress
+    Private Sub maincad_SplitMouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
 
         If mh.JikuHyoji = 0 Or mh.JikuHyoji = 4 Or ritumen_bord.Visible Then Exit Sub
 
@@ -39,7 +39,7 @@ Partial Public Class maincad
     End Sub
 
 
-    Private Sub maincad_SplitMouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp, Text壁仕倍率２.KeyDown, Text壁仕倍率１.KeyPress
+    Private Sub maincad_SplitMouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
 
         If mh.JikuHyoji = 0 Or mh.JikuHyoji = 4 Or ritumen_bord.Visible Then Exit Sub
 

@@ -79,7 +79,7 @@ Partial Public Class maincad
         ina = 0
         GamenSaihyoji()
     End Sub
-    Private Sub CheckＤＦ床面積_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckＤＦ床面積.CheckedChanged, Text簡ベタ基礎面.KeyPress
+    Private Sub CheckＤＦ床面積_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckＤＦ床面積.CheckedChanged
         If CheckＤＦ床面積.Checked = False Then
             ma.mh.TyokuYukaMensekiChk = False
             CheckＤＦ床面積.BackColor = Color.FromKnownColor(KnownColor.Control)
@@ -98,7 +98,7 @@ Partial Public Class maincad
     End Sub
 
 
-    Private Sub CheckＤＦ壁率比面積_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckＤＦ壁率比面積.CheckedChanged, Text簡ベタ基礎コン重.KeyPress
+    Private Sub CheckＤＦ壁率比面積_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckＤＦ壁率比面積.CheckedChanged
 
         If CheckＤＦ壁率比面積.Checked = False Then
             ma.mh.TyokuKaberituMensekiChk = False
@@ -114,7 +114,7 @@ Partial Public Class maincad
     End Sub
 
 
-    Private Sub Text１種地盤_TextChanged(sender As Object, e As EventArgs) Handles Textばらつき.TextChanged, Text地震地域係数.TextChanged, Text３種地盤.TextChanged, Text２種地盤.TextChanged, Text１種地盤.TextChanged, Text簡ベタ基礎外立重.KeyPress
+    Private Sub Text１種地盤_TextChanged(sender As Object, e As EventArgs) Handles Textばらつき.TextChanged, Text地震地域係数.TextChanged, Text３種地盤.TextChanged, Text２種地盤.TextChanged, Text１種地盤.TextChanged
         ' Any change to these inputs marks the overview settings as edited.
         ma.mh.GaiyoSetteiCHK = True
         ' Only the box for the selected ground type is read; other WJibanSyurui values leave

@@ -1,7 +1,6 @@
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
-    Dim iiv%
 
     Private Sub tes()
         ' WorkStyle 35 skips gathering selection data, so inn keeps whatever an earlier call left.
@@ -343,7 +342,7 @@ Partial Public Class maincad
     ''' This also handles KeyPress of Text簡ベタ基礎外立重下, so it runs on every key typed there, including
     ''' the warning below.
     ''' </summary>
-    Private Sub Button性能表示壁量再計算_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button性能表示壁量再計算.Click, Text簡ベタ基礎外立重下.KeyPress
+    Private Sub Button性能表示壁量再計算_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button性能表示壁量再計算.Click
         Dim keisu As Single = 0
         Dim hekiryo As Single = 0
         ' If neither grade 2 nor grade 3 is checked, keisu stays 0. Every nonzero floor then shows

@@ -8,7 +8,7 @@ Partial Public Class maincad
     ''' Also runs on each key press in Text簡ベタ基礎内立重, so sender and e may come from either event;
     ''' only mh state is read.
     ''' </summary>
-    Private Sub Timer1_Tick(sender As System.Object, e As System.EventArgs) Handles Timer1.Tick, Text簡ベタ基礎内立重.KeyPress
+    Private Sub Timer1_Tick(sender As System.Object, e As System.EventArgs) Handles Timer1.Tick
         Dim sendf(1) As String
         Dim strCell1 As String
         Dim strCell2 As String
@@ -236,7 +236,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Key presses in Text簡ベタ基礎重 advance the counter just like timer ticks.
     ''' </summary>
-    Private Sub Timer2_Tick(sender As System.Object, e As System.EventArgs) Handles Timer2.Tick, Text簡ベタ基礎重.KeyPress
+    Private Sub Timer2_Tick(sender As System.Object, e As System.EventArgs) Handles Timer2.Tick
         mh.HozonTime += 1
         ' The limit is JidoHozonTime times 60 counts, so a setting of 5 saves after 300. A setting
         ' of 0 or less saves on every pass.

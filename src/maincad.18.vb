@@ -10,7 +10,7 @@ Partial Public Class maincad
     ''' </summary>
     Dim iWidth%, iHeight%
 
-    Private Sub Me_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown, sub_bord.PreviewKeyDown, sub_bord.KeyDown, Panelドラッグドロップ.DragEnter, Text積雪厚.KeyPress, Text積雪単位荷重.KeyPress
+    Private Sub Me_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown, sub_bord.KeyDown
         Dim OldScale As Double
 
         ' Saved before any change so that a rejected zoom puts back the exact prior value.

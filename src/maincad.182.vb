@@ -79,7 +79,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Also runs on every key press in the text box.
     ''' </summary>
-    Private Sub Button属性移動設定_Click(sender As Object, e As EventArgs) Handles Button属性移動設定.Click, Text簡ベタ基礎立上り重量計.KeyPress
+    Private Sub Button属性移動設定_Click(sender As Object, e As EventArgs) Handles Button属性移動設定.Click
         tml()
     End Sub
 End Class

@@ -2,8 +2,7 @@ Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
     '壁の変更（ｲ,ﾛ,ﾖ）
-    Private Sub sub_bord_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles _
-        Text工事名称.KeyPress, Text属性移動Ｙ.KeyDown, sub_bord.MouseUp
+    Private Sub sub_bord_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles sub_bord.MouseUp
 
         ' Handles a click on the plan. It finds the wall under the cursor and steps that wall's
         ' specification in imz column 10 and CadData column 10, or for a gable wall it swaps

@@ -14,7 +14,7 @@ Partial Public Class maincad
     ''' </summary>
     Dim FileNo19 As Integer
 
-    Private Sub Check考慮無床面有_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check考慮無床面有.CheckedChanged, Text簡地耐力床面2.KeyPress
+    Private Sub Check考慮無床面有_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check考慮無床面有.CheckedChanged
         ' Val gives 0 for blank or non-numeric label text, so an empty first-floor seismic value
         ' blocks this option the same as a real zero.
         If Val(Label地震１階.Text) = 0 And Check考慮無床面有.Checked = True Then
@@ -46,7 +46,7 @@ Partial Public Class maincad
         pctview() : StatusHyoji()
     End Sub
 
-    Private Sub ButtonＤＸＦ図面_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonＤＸＦ図面.Click, Text簡地耐力重量1.KeyPress
+    Private Sub ButtonＤＸＦ図面_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonＤＸＦ図面.Click
         ' A zero or non-numeric grid unit blocks the switch into drawing mode before any project
         ' field is copied.
         If Val(Text単位グリッド.Text) = 0 Then
@@ -242,7 +242,7 @@ Partial Public Class maincad
         sub_bord.Focus()
     End Sub
 
-    Private Sub ButtonＤＸＦ図面削除_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonＤＸＦ図面削除.Click, Text簡地耐力重量2.KeyPress
+    Private Sub ButtonＤＸＦ図面削除_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonＤＸＦ図面削除.Click
         ' Both counts zero means there is no imported drawing data to clear.
         If ma.mh.DxfDataXcount = 0 And ma.mh.DxfDataYcount = 0 Then
             MessageBox.Show(ma.ml.ohl(), ma.ml.ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
@@ -273,7 +273,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Every origin menu item only shows this message; none of them changes the origin.
     ''' </summary>
-    Private Sub ButtonＤＸＦ図面削除_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 原点中央ToolStripMenuItem.Click, 原点左上ToolStripMenuItem.Click, 原点右上ToolStripMenuItem.Click, 原点左下ToolStripMenuItem.Click, 原点右下ToolStripMenuItem.Click, Text簡地耐力重量4.KeyPress
+    Private Sub ButtonＤＸＦ図面削除_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 原点中央ToolStripMenuItem.Click, 原点左上ToolStripMenuItem.Click, 原点右上ToolStripMenuItem.Click, 原点左下ToolStripMenuItem.Click, 原点右下ToolStripMenuItem.Click
         MessageBox.Show(ma.ml.ofg(), ma.ml.ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
     End Sub
 
@@ -321,13 +321,13 @@ Partial Public Class maincad
         End If
     End Sub
 
-    Private Sub Panel筋かい表_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles GroupBox54.DoubleClick, Panel筋かい表.DoubleClick, Label筋かい階４.DoubleClick, Label筋かい階３.DoubleClick, Label筋かい階１.DoubleClick, Label筋かい階２.DoubleClick, Label筋かい数４.DoubleClick, Label筋かい数３.DoubleClick, Label筋かい数２.DoubleClick, Label筋かい数１.DoubleClick, Text簡地耐力重量0.KeyPress
+    Private Sub Panel筋かい表_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles GroupBox54.DoubleClick, Panel筋かい表.DoubleClick, Label筋かい階４.DoubleClick, Label筋かい階３.DoubleClick, Label筋かい階１.DoubleClick, Label筋かい階２.DoubleClick, Label筋かい数４.DoubleClick, Label筋かい数３.DoubleClick, Label筋かい数２.DoubleClick, Label筋かい数１.DoubleClick
         サブパネルToolStripMenuItem.Checked = False
         Panel筋かい表.Visible = False
 
     End Sub
 
-    Private Sub Radio壁準耐_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio性能壁準耐.CheckedChanged, Radio性能壁掃出.CheckedChanged, Radio性能壁腰中.CheckedChanged, Radio性能壁小窓.CheckedChanged, Radio性能壁腰大.CheckedChanged, Text簡地耐力重量計.KeyPress
+    Private Sub Radio壁準耐_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio性能壁準耐.CheckedChanged, Radio性能壁掃出.CheckedChanged, Radio性能壁腰中.CheckedChanged, Radio性能壁小窓.CheckedChanged, Radio性能壁腰大.CheckedChanged
 
         ' The value read through CallByName is 0-based and HMKaiko is 1-based: 0 gives 1.
         ma.mh.HMKaiko = CallByName(sender, ma.ml.kff(), CallType.Get) + 1
@@ -357,7 +357,7 @@ Partial Public Class maincad
         End If
     End Sub
 
-    Private Sub フォルダ変更ToolStripMenuItem_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles フォルダ変更ToolStripMenuItem.MouseEnter, Text簡地耐力上屋平家無.KeyPress
+    Private Sub フォルダ変更ToolStripMenuItem_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles フォルダ変更ToolStripMenuItem.MouseEnter
         ' Checked when the mouse enters the parent menu, so 退避フォルダ is only clickable once a
         ' fallback folder is recorded.
         If ma.mh.TaihiDRIVE = "" Then
@@ -368,7 +368,7 @@ Partial Public Class maincad
 
     End Sub
 
-    Private Sub デフォルトフォルダToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles デフォルトフォルダToolStripMenuItem.Click, Text簡地耐力上屋その他無.KeyPress
+    Private Sub デフォルトフォルダToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles デフォルトフォルダToolStripMenuItem.Click
         Dim ATenpuStr As String = ""
         Dim buf2 As String = ""
 
@@ -414,7 +414,7 @@ Partial Public Class maincad
 
     End Sub
 
-    Private Sub 退避フォルダToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles 退避フォルダToolStripMenuItem.Click, Text簡地耐力上屋平家.KeyPress
+    Private Sub 退避フォルダToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles 退避フォルダToolStripMenuItem.Click
         Dim ATenpuStr As String = ""
         Dim buf2 As String = ""
 
@@ -457,7 +457,7 @@ Partial Public Class maincad
 
     End Sub
 
-    Private Sub フォルダクリップToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles フォルダクリップToolStripMenuItem.Click, Text簡地耐力上屋その他.KeyPress
+    Private Sub フォルダクリップToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles フォルダクリップToolStripMenuItem.Click
         ' With no data folder set, nothing is copied and no prompt appears.
         If ma.mh.DATADRIVE = "" Then Exit Sub
         If MessageBox.Show(ma.ml.ogy(), ma.ml.kfm(), MessageBoxButtons.YesNo, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.Yes Then
@@ -470,7 +470,7 @@ Partial Public Class maincad
     ''' Only codes 0, 1, 3, 4, 6, 7 and 9 are set here; 2, 5 and 8 never come from this handler.
     ''' With no listed button checked, SujikaiSyurui is unchanged.
     ''' </summary>
-    Private Sub 筋１つ選択_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Radio特壁筋90.CheckedChanged, Radio特壁筋902.CheckedChanged, Radio特壁筋なし.CheckedChanged, Radio特壁筋45.CheckedChanged, Radio特壁筋452.CheckedChanged, Radio特壁筋30.CheckedChanged, Radio特壁筋302.CheckedChanged, Text簡地耐力平家.KeyPress
+    Private Sub 筋１つ選択_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Radio特壁筋90.CheckedChanged, Radio特壁筋902.CheckedChanged, Radio特壁筋なし.CheckedChanged, Radio特壁筋45.CheckedChanged, Radio特壁筋452.CheckedChanged, Radio特壁筋30.CheckedChanged, Radio特壁筋302.CheckedChanged
         If Radio特壁筋なし.Checked = True Then
             ma.mh.SujikaiSyurui = 0
         ElseIf Radio特壁筋30.Checked = True Then
@@ -489,7 +489,7 @@ Partial Public Class maincad
 
     End Sub
 
-    Private Sub AUTO開くToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles AUTO開くToolStripMenuItem.Click, Text簡地耐力その他.KeyPress
+    Private Sub AUTO開くToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles AUTO開くToolStripMenuItem.Click
         Dim buf As String = ""
         Dim ATenpuStr2 As String = ""
         Dim ATenpuStr3 As String = ""

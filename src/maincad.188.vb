@@ -1,7 +1,6 @@
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
-    Private Declare Auto Function MessageBoxTimeout Lib "User32.dll" Alias "MessageBoxTimeout" (ByVal p0 As IntPtr, ByVal p1 As String, ByVal p2 As String, ByVal p3 As Integer, ByVal p4 As Integer, ByVal p5 As Integer) As MsgBoxResult
 
     Private Sub Check9００未満算定_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check９００未満算定.CheckedChanged
         ' While mh.Saisyo1Chk is True the toggle is ignored completely: mh.HozonCHK is not set and

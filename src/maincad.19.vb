@@ -8,7 +8,7 @@ Partial Public Class maincad
     '　　戻り値    :
     '**********************************************************************************
     Private Sub main_bord_MouseWheel(ByVal sender As Object, _
-             ByVal e As System.Windows.Forms.MouseEventArgs) Handles Text壁仕倍率３.KeyDown, Text壁仕要素２.KeyPress, main_bord.MouseWheel
+             ByVal e As System.Windows.Forms.MouseEventArgs) Handles main_bord.MouseWheel
 
         ' Saved so that a zoom step outside the allowed range can be undone.
         Dim temp As Double = mh.scaleFactor

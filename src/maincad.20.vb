@@ -7,9 +7,6 @@ Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
     Private viewWidth As Integer, viewHeight As Integer
-    Private Declare Auto Function MessageBoxTimeout Lib "User32.dll" Alias "MessageBoxTimeout" ( _
-    ByVal hWnd As IntPtr, ByVal lpText As String, ByVal lpCaption As String, _
-    ByVal uType As Integer, ByVal wLanguageId As Integer, ByVal dwMilliseconds As Integer) As MsgBoxResult
 
     Private Sub main_bord_PreviewKeyDown(ByVal sender As Object, ByVal e As PreviewKeyDownEventArgs) Handles main_bord.PreviewKeyDown
         Select Case e.KeyCode

@@ -248,7 +248,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Also runs on every key press in Text柱負担２階階高.
     ''' </summary>
-    Private Sub Button印刷_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button印刷.Click, Text柱負担２階階高.KeyPress
+    Private Sub Button印刷_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button印刷.Click
         Dim i1 As Integer
         Dim Pa2 As String = ""
 

@@ -44,9 +44,6 @@ Partial Public Class maincad
     End Sub
 #End Region
 
-    <System.Runtime.InteropServices.DllImport("User32.dll", EntryPoint:="MessageBoxTimeout", CharSet:=System.Runtime.InteropServices.CharSet.Auto)> _
-    Private Shared Function MessageBoxTimeout(ByVal p0 As IntPtr, ByVal p1 As String, ByVal p2 As String, ByVal p3 As Integer, ByVal p4 As Integer, ByVal p5 As Integer) As MsgBoxResult
-    End Function
 
     ''' <summary>
     ''' PrintPage runs once per page, so progress is kept in form fields between calls. FlgExe holds

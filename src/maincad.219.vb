@@ -667,19 +667,6 @@ closeForm:
 
 #Region "メイン処理"
 
-    ''' <summary>
-    ''' Declare Auto lets the marshaller bind the Unicode entry point of MessageBoxTimeout.
-    ''' </summary>
-    Private Declare Auto Function irx _
-    Lib "User32.dll" _
-    Alias "MessageBoxTimeout" (
-            ByVal hWnd As IntPtr,
-            ByVal text As String,
-            ByVal caption As String,
-            ByVal type As Integer,
-            ByVal languageId As Integer,
-            ByVal milliseconds As Integer
-                    ) As MsgBoxResult
 
 #End Region
 

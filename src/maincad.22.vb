@@ -27,16 +27,6 @@ Partial Public Class maincad
 
     'Viewの大きさを取得
 
-    <DllImport("User32.dll", EntryPoint:="MessageBoxTimeout", CharSet:=CharSet.Auto)>
-    Private Shared Function MessageBoxTimeout _
-                (ByVal hWnd As IntPtr,
-                 ByVal lpText As String,
-                 ByVal lpCaption As String,
-                 ByVal uType As Integer,
-                 ByVal wLanguageId As Integer,
-                 ByVal dwMilliseconds As Integer) _
-                 As MsgBoxResult
-    End Function
 
     Private Sub main_bord_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles main_bord.MouseMove
 

@@ -365,7 +365,7 @@ Partial Public Class maincad
 
     End Sub
 
-    Private Sub Text太陽Ｐ面積係数1_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles Text筋かい面Ｙ３.KeyDown, Text太陽Ｐ面積係数1.KeyPress
+    Private Sub Text太陽Ｐ面積係数1_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles Text太陽Ｐ面積係数1.KeyPress
         ' Enter is let through. Other characters outside ml.kfb to ml.kfc are dropped unless they
         ' equal ml.kfd or ml.kfe.
         If eventArgs.KeyChar = ChrW(13) Then
@@ -378,7 +378,7 @@ Partial Public Class maincad
         End If
     End Sub
 
-    Private Sub Text太陽Ｐ面積係数2_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles Text筋かい面Ｙ２.KeyDown, Text太陽Ｐ面積係数2.KeyPress
+    Private Sub Text太陽Ｐ面積係数2_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles Text太陽Ｐ面積係数2.KeyPress
         If eventArgs.KeyChar = ChrW(13) Then
             Exit Sub
         ElseIf (eventArgs.KeyChar < ml.kfb) Or (eventArgs.KeyChar > ml.kfc) Then
@@ -389,7 +389,7 @@ Partial Public Class maincad
         End If
     End Sub
 
-    Private Sub Text太陽Ｐ面積係数3_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles Text筋かい面Ｙ１.KeyDown, Text太陽Ｐ面積係数3.KeyPress
+    Private Sub Text太陽Ｐ面積係数3_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles Text太陽Ｐ面積係数3.KeyPress
         If eventArgs.KeyChar = ChrW(13) Then
             Exit Sub
         ElseIf (eventArgs.KeyChar < ml.kfb) Or (eventArgs.KeyChar > ml.kfc) Then
@@ -400,7 +400,7 @@ Partial Public Class maincad
         End If
     End Sub
 
-    Private Sub Text建物高h_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles ToolStrip印刷.Click, 印刷ToolStripMenuItem.Click, Text建物高h.KeyPress
+    Private Sub Text建物高h_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles Text建物高h.KeyPress
         If eventArgs.KeyChar = ChrW(13) Then
             Exit Sub
         ElseIf (eventArgs.KeyChar < ml.kfb) Or (eventArgs.KeyChar > ml.kfc) Then
@@ -445,7 +445,7 @@ Partial Public Class maincad
 
     End Sub
 
-    Private Sub CheckＤＦ床面積_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Text内訳Af1.TextChanged, Text内訳Af2.TextChanged, Text内訳Af3.TextChanged
+    Private Sub Text内訳Af_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Text内訳Af1.TextChanged, Text内訳Af2.TextChanged, Text内訳Af3.TextChanged
 
 
         ' With modeFlag True, edits to the area breakdown do not tick CheckＤＦ床面積.

@@ -123,7 +123,7 @@ true2:
     ''' enables the copy count. Preview locks it at 1. If neither radio button is checked, the
     ''' control is left as it is.
     ''' </summary>
-    Private Sub Radio表示プレビュー_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles Radio表示プレビュー.CheckedChanged, Text建物軒出.KeyPress
+    Private Sub Radio表示プレビュー_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles Radio表示プレビュー.CheckedChanged
 
         If Radio表示印刷.Checked = True Then
             Numeric部数.Enabled = True

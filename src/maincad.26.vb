@@ -9,7 +9,7 @@ Partial Public Class maincad
     ''' when repeated. With Radio３階建 checked neither layout branch runs; only the shared resets and
     ''' the grade lock at the end apply.
     ''' </summary>
-    Private Sub Radio階建_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio３階建.CheckedChanged, Radio２階建.CheckedChanged, Radio平家建.CheckedChanged, Text内壁面積2.KeyPress
+    Private Sub Radio階建_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio３階建.CheckedChanged, Radio２階建.CheckedChanged, Radio平家建.CheckedChanged
         ' Set on every run, key presses included.
         ma.mh.GaiyoSetteiCHK = True
         ' Enabled for every storey count. For three storeys, the grade radios inside are disabled

@@ -12,7 +12,7 @@ Partial Public Class maincad
     ''' This handler also runs on every key press in Text内訳Af2. The button text is the toggle state;
     ''' if it matches neither mzl nor mzm, nothing changes.
     ''' </summary>
-    Private Sub Buttonベタ基礎印刷全選択_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text内訳Af2.KeyPress, Buttonベタ基礎印刷全選択.Click
+    Private Sub Buttonベタ基礎印刷全選択_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Buttonベタ基礎印刷全選択.Click
         If Buttonベタ基礎印刷全選択.Text = ma.ml.mzl Then
             Buttonベタ基礎印刷全選択.Text = ma.ml.mzm
             ' Only enabled page boxes are ticked, but clearing unticks all of them whatever their
@@ -32,7 +32,7 @@ Partial Public Class maincad
         End If
     End Sub
 
-    Private Sub Checkベタ基礎頁印刷_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text建物屋根勾配.KeyPress, Checkベタ基礎頁印刷.CheckedChanged
+    Private Sub Checkベタ基礎頁印刷_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Checkベタ基礎頁印刷.CheckedChanged
         If Checkベタ基礎頁印刷.Checked = True Then
             ma.mh.ベタ基礎印刷頁有 = True
         Else

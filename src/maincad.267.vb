@@ -275,7 +275,7 @@ Partial Public Class maincad
     End Sub
 
     '横架材間計算ボタン
-    Private Sub Button横架材間計算_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Text小屋裏荷重2.KeyPress, Button横架材間計算.Click
+    Private Sub Button横架材間計算_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button横架材間計算.Click
 
         MessageBox.Show( _
             ma.ml.mye(), _
@@ -379,7 +379,7 @@ Partial Public Class maincad
     ''' Enter is swallowed and focus stays in this box. Any other character outside the range kfb to
     ''' kfc is rejected unless it equals kfd.
     ''' </summary>
-    Private Sub Text柱負担２階壁量_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles プリンター選択Combo.TextChanged, Text柱負担２階壁量.KeyPress
+    Private Sub Text柱負担２階壁量_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text柱負担２階壁量.KeyPress
         If e.KeyChar = ChrW(Keys.Enter) Then
             Text柱負担２階壁量.Focus()
             e.Handled = True
@@ -388,7 +388,7 @@ Partial Public Class maincad
         End If
     End Sub
 
-    Private Sub Text柱負担１階壁量_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Button戻る.Click, Text柱負担１階壁量.KeyPress
+    Private Sub Text柱負担１階壁量_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text柱負担１階壁量.KeyPress
         If e.KeyChar = ChrW(Keys.Enter) Then
             Text柱負担１階壁量.Focus()
             e.Handled = True
@@ -423,7 +423,7 @@ Partial Public Class maincad
         End If
     End Sub
 
-    Private Sub Text柱負担せん断力_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ToolStrip保存.Click, 上書き保存ToolStripMenuItem.Click, Text柱負担せん断力.KeyPress
+    Private Sub Text柱負担せん断力_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text柱負担せん断力.KeyPress
         If e.KeyChar = ChrW(Keys.Enter) Then
             Text柱負担せん断力.Focus()
             e.Handled = True
@@ -438,7 +438,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' The first-floor story height accepts both kfd and kfe.
     ''' </summary>
-    Private Sub Text柱負担１階階高_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles 戻るToolStripMenuItem.Click, Text柱負担１階階高.KeyPress
+    Private Sub Text柱負担１階階高_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text柱負担１階階高.KeyPress
         If e.KeyChar = ChrW(Keys.Enter) Then
             Text柱負担１階階高.Focus()
             e.Handled = True

@@ -6,7 +6,7 @@ Partial Class maincad
     ''' this box when Enter is pressed. Every handler below repeats the same body for its own box,
     ''' so a change to the rule has to be made in each one.
     ''' </summary>
-    Private Sub Text簡易重量１階長辺_KeyPress(sender As Object, e As KeyPressEventArgs) Handles 小屋裏物置の関係法令ToolStripMenuItem.Click, Text簡易重量１階長辺.KeyPress
+    Private Sub Text簡易重量１階長辺_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Text簡易重量１階長辺.KeyPress
         ' Enter is checked first, so it never reaches the character filter below.
         If e.KeyChar = ControlChars.Cr Then
             ' Focus returns to this same box, so Enter never advances to another field.
@@ -26,7 +26,7 @@ Partial Class maincad
     ''' <summary>
     ''' Same key filter and Enter rule as Text簡易重量１階長辺_KeyPress.
     ''' </summary>
-    Private Sub Text簡易重量２階階高_KeyPress(sender As Object, e As KeyPressEventArgs) Handles 柱金物補正１階ToolStripMenuItem.Click, Text簡易重量２階階高.KeyPress
+    Private Sub Text簡易重量２階階高_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Text簡易重量２階階高.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡易重量２階階高.Focus()
             e.Handled = True
@@ -38,7 +38,7 @@ Partial Class maincad
     ''' <summary>
     ''' Same key filter and Enter rule as Text簡易重量１階長辺_KeyPress.
     ''' </summary>
-    Private Sub Text簡易重量２階床面積_KeyPress(sender As Object, e As KeyPressEventArgs) Handles 地震地域係数ToolStripMenuItem.Click, Text簡易重量２階床面積.KeyPress
+    Private Sub Text簡易重量２階床面積_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Text簡易重量２階床面積.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡易重量２階床面積.Focus()
             e.Handled = True
@@ -50,7 +50,7 @@ Partial Class maincad
     ''' <summary>
     ''' Same key filter and Enter rule as Text簡易重量１階長辺_KeyPress.
     ''' </summary>
-    Private Sub Text簡易重量２階短辺_KeyPress(sender As Object, e As KeyPressEventArgs) Handles 軸組と一覧ToolStripMenuItem.Click, Text簡易重量２階短辺.KeyPress
+    Private Sub Text簡易重量２階短辺_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Text簡易重量２階短辺.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡易重量２階短辺.Focus()
             e.Handled = True
@@ -62,7 +62,7 @@ Partial Class maincad
     ''' <summary>
     ''' Same key filter and Enter rule as Text簡易重量１階長辺_KeyPress.
     ''' </summary>
-    Private Sub Text簡易重量２階長辺_KeyPress(sender As Object, e As KeyPressEventArgs) Handles 起動不具合ToolStripMenuItem.Click, Text簡易重量２階長辺.KeyPress
+    Private Sub Text簡易重量２階長辺_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Text簡易重量２階長辺.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡易重量２階長辺.Focus()
             e.Handled = True
@@ -74,7 +74,7 @@ Partial Class maincad
     ''' <summary>
     ''' Same key filter and Enter rule as Text簡易重量１階長辺_KeyPress.
     ''' </summary>
-    Private Sub Text簡Ｒ屋根荷重_KeyPress(sender As Object, e As KeyPressEventArgs) Handles 赤枠異常ToolStripMenuItem.Click, Text簡Ｒ屋根荷重.KeyPress
+    Private Sub Text簡Ｒ屋根荷重_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Text簡Ｒ屋根荷重.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡Ｒ屋根荷重.Focus()
             e.Handled = True
@@ -86,7 +86,7 @@ Partial Class maincad
     ''' <summary>
     ''' Same key filter and Enter rule as Text簡易重量１階長辺_KeyPress.
     ''' </summary>
-    Private Sub Text簡Ｒ太陽荷重_KeyPress(sender As Object, e As KeyPressEventArgs) Handles 免責ToolStripMenuItem.Click, Text簡Ｒ太陽荷重.KeyPress
+    Private Sub Text簡Ｒ太陽荷重_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Text簡Ｒ太陽荷重.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡Ｒ太陽荷重.Focus()
             e.Handled = True
@@ -98,7 +98,7 @@ Partial Class maincad
     ''' <summary>
     ''' Same key filter and Enter rule as Text簡易重量１階長辺_KeyPress.
     ''' </summary>
-    Private Sub Text簡Ｒ断熱荷重_KeyPress(sender As Object, e As KeyPressEventArgs) Handles バージョン情報ToolStripMenuItem.Click, Text簡Ｒ断熱荷重.KeyPress
+    Private Sub Text簡Ｒ断熱荷重_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Text簡Ｒ断熱荷重.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡Ｒ断熱荷重.Focus()
             e.Handled = True
@@ -110,7 +110,7 @@ Partial Class maincad
     ''' <summary>
     ''' Same key filter and Enter rule as Text簡易重量１階長辺_KeyPress.
     ''' </summary>
-    Private Sub Text簡Ｒ積雪荷重_KeyPress(sender As Object, e As KeyPressEventArgs) Handles 選択解除ToolStripMenuItem.Click, Text簡Ｒ積雪荷重.KeyPress
+    Private Sub Text簡Ｒ積雪荷重_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Text簡Ｒ積雪荷重.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡Ｒ積雪荷重.Focus()
             e.Handled = True
@@ -122,7 +122,7 @@ Partial Class maincad
     ''' <summary>
     ''' Same key filter and Enter rule as Text簡易重量１階長辺_KeyPress.
     ''' </summary>
-    Private Sub Text簡Ｒ積雪量_KeyPress(sender As Object, e As KeyPressEventArgs) Handles 属性編集ToolStripMenuItem.Click, Text簡Ｒ積雪量.KeyPress
+    Private Sub Text簡Ｒ積雪量_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Text簡Ｒ積雪量.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡Ｒ積雪量.Focus()
             e.Handled = True
@@ -134,7 +134,7 @@ Partial Class maincad
     ''' <summary>
     ''' Same key filter and Enter rule as Text簡易重量１階長辺_KeyPress.
     ''' </summary>
-    Private Sub Text簡Ｒ荷重合計_KeyPress(sender As Object, e As KeyPressEventArgs) Handles 全ＤＡＴＡToolStripMenuItem.Click, 表示階ToolStripMenuItem.Click, Text簡Ｒ荷重合計.KeyPress
+    Private Sub Text簡Ｒ荷重合計_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Text簡Ｒ荷重合計.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡Ｒ荷重合計.Focus()
             e.Handled = True
@@ -146,7 +146,7 @@ Partial Class maincad
     ''' <summary>
     ''' Same key filter and Enter rule as Text簡易重量１階長辺_KeyPress.
     ''' </summary>
-    Private Sub Text簡Ｒ屋根面積_KeyPress(sender As Object, e As KeyPressEventArgs) Handles 全ＤＡＴＡ２ToolStripMenuItem1.Click, 表示階２ToolStripMenuItem.Click, Text簡Ｒ屋根面積.KeyPress
+    Private Sub Text簡Ｒ屋根面積_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Text簡Ｒ屋根面積.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡Ｒ屋根面積.Focus()
             e.Handled = True
@@ -158,7 +158,7 @@ Partial Class maincad
     ''' <summary>
     ''' Same key filter and Enter rule as Text簡易重量１階長辺_KeyPress.
     ''' </summary>
-    Private Sub Text簡Ｒ小屋面積_KeyPress(sender As Object, e As KeyPressEventArgs) Handles 原点自動移動するToolStripMenuItem.Click, Text簡Ｒ小屋面積.KeyPress
+    Private Sub Text簡Ｒ小屋面積_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Text簡Ｒ小屋面積.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡Ｒ小屋面積.Focus()
             e.Handled = True
@@ -170,7 +170,7 @@ Partial Class maincad
     ''' <summary>
     ''' Same key filter and Enter rule as Text簡易重量１階長辺_KeyPress.
     ''' </summary>
-    Private Sub Text簡Ｒ小屋荷重_KeyPress(sender As Object, e As KeyPressEventArgs) Handles 前に戻すToolStripMenuItem.Click, 前に戻す２ToolStripMenuItem.Click, 前に戻す３ToolStripMenuItem.Click, Text簡Ｒ小屋荷重.KeyPress
+    Private Sub Text簡Ｒ小屋荷重_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Text簡Ｒ小屋荷重.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡Ｒ小屋荷重.Focus()
             e.Handled = True
@@ -181,7 +181,7 @@ Partial Class maincad
     ''' <summary>
     ''' Same key filter and Enter rule as Text簡易重量１階長辺_KeyPress.
     ''' </summary>
-    Private Sub Text簡Ｒ小屋長積載_KeyPress(sender As Object, e As KeyPressEventArgs) Handles 補助線全削除ToolStripMenuItem.Click, Text簡Ｒ小屋長積載.KeyPress
+    Private Sub Text簡Ｒ小屋長積載_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Text簡Ｒ小屋長積載.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡Ｒ小屋長積載.Focus()
             e.Handled = True
@@ -193,7 +193,7 @@ Partial Class maincad
     ''' <summary>
     ''' Same key filter and Enter rule as Text簡易重量１階長辺_KeyPress.
     ''' </summary>
-    Private Sub Text簡Ｒ小屋地積載_KeyPress(sender As Object, e As KeyPressEventArgs) Handles 全床壁柱上階複写ToolStripMenuItem.Click, Text簡Ｒ小屋地積載.KeyPress
+    Private Sub Text簡Ｒ小屋地積載_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Text簡Ｒ小屋地積載.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡Ｒ小屋地積載.Focus()
             e.Handled = True
@@ -205,7 +205,7 @@ Partial Class maincad
     ''' <summary>
     ''' Same key filter and Enter rule as Text簡易重量１階長辺_KeyPress.
     ''' </summary>
-    Private Sub Text簡Ｒ小屋長荷重計_KeyPress(sender As Object, e As KeyPressEventArgs) Handles 四角床全削除ToolStripMenuItem.Click, Text簡Ｒ小屋長荷重計.KeyPress
+    Private Sub Text簡Ｒ小屋長荷重計_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Text簡Ｒ小屋長荷重計.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡Ｒ小屋長荷重計.Focus()
             e.Handled = True
@@ -217,7 +217,7 @@ Partial Class maincad
     ''' <summary>
     ''' Same key filter and Enter rule as Text簡易重量１階長辺_KeyPress.
     ''' </summary>
-    Private Sub Text簡Ｒ小屋地荷重計_KeyPress(sender As Object, e As KeyPressEventArgs) Handles 三角床全削除ToolStripMenuItem.Click, Text簡Ｒ小屋地荷重計.KeyPress
+    Private Sub Text簡Ｒ小屋地荷重計_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Text簡Ｒ小屋地荷重計.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡Ｒ小屋地荷重計.Focus()
             e.Handled = True
@@ -229,7 +229,7 @@ Partial Class maincad
     ''' <summary>
     ''' Same key filter and Enter rule as Text簡易重量１階長辺_KeyPress.
     ''' </summary>
-    Private Sub Text簡２外荷重_KeyPress(sender As Object, e As KeyPressEventArgs) Handles 多角床全削除ToolStripMenuItem.Click, Text簡２外荷重.KeyPress
+    Private Sub Text簡２外荷重_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Text簡２外荷重.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡２外荷重.Focus()
             e.Handled = True
@@ -241,7 +241,7 @@ Partial Class maincad
     ''' <summary>
     ''' Same key filter and Enter rule as Text簡易重量１階長辺_KeyPress.
     ''' </summary>
-    Private Sub Text簡２内荷重_KeyPress(sender As Object, e As KeyPressEventArgs) Handles 小屋裏物置全削除ToolStripMenuItem.Click, Text簡２内荷重.KeyPress
+    Private Sub Text簡２内荷重_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Text簡２内荷重.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡２内荷重.Focus()
             e.Handled = True
@@ -253,7 +253,7 @@ Partial Class maincad
     ''' <summary>
     ''' Same key filter and Enter rule as Text簡易重量１階長辺_KeyPress.
     ''' </summary>
-    Private Sub Text簡２壁断荷重_KeyPress(sender As Object, e As KeyPressEventArgs) Handles 上削除ToolStripMenuItem.Click, 下削除ToolStripMenuItem.Click, 左削除ToolStripMenuItem.Click, 右削除ToolStripMenuItem.Click, 全削除ToolStripMenuItem.Click, 各階全削除ToolStripMenuItem.Click, 全階全削除ToolStripMenuItem.Click, Text簡２壁断荷重.KeyPress
+    Private Sub Text簡２壁断荷重_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Text簡２壁断荷重.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡２壁断荷重.Focus()
             e.Handled = True
@@ -265,7 +265,7 @@ Partial Class maincad
     ''' <summary>
     ''' Same key filter and Enter rule as Text簡易重量１階長辺_KeyPress.
     ''' </summary>
-    Private Sub Text簡２壁開荷重_KeyPress(sender As Object, e As KeyPressEventArgs) Handles バルコニーその他床全削除ToolStripMenuItem.Click, Text簡２壁開荷重.KeyPress
+    Private Sub Text簡２壁開荷重_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Text簡２壁開荷重.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡２壁開荷重.Focus()
             e.Handled = True
@@ -276,7 +276,7 @@ Partial Class maincad
     ''' <summary>
     ''' Same key filter and Enter rule as Text簡易重量１階長辺_KeyPress.
     ''' </summary>
-    Private Sub Text簡２壁荷重計_KeyPress(sender As Object, e As KeyPressEventArgs) Handles 部屋線消去全削除ToolStripMenuItem.Click, Text簡２壁荷重計.KeyPress
+    Private Sub Text簡２壁荷重計_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Text簡２壁荷重計.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡２壁荷重計.Focus()
             e.Handled = True
@@ -287,7 +287,7 @@ Partial Class maincad
     ''' <summary>
     ''' Same key filter and Enter rule as Text簡易重量１階長辺_KeyPress.
     ''' </summary>
-    Private Sub Text簡２壁床面積_KeyPress(sender As Object, e As KeyPressEventArgs) Handles 耐力壁全削除ToolStripMenuItem.Click, Text簡２壁床面積.KeyPress
+    Private Sub Text簡２壁床面積_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Text簡２壁床面積.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡２壁床面積.Focus()
             e.Handled = True
@@ -298,7 +298,7 @@ Partial Class maincad
     ''' <summary>
     ''' Same key filter and Enter rule as Text簡易重量１階長辺_KeyPress.
     ''' </summary>
-    Private Sub Text簡２壁外壁単位_KeyPress(sender As Object, e As KeyPressEventArgs) Handles 準耐力壁全削除ToolStripMenuItem.Click, Text簡２壁外壁単位.KeyPress
+    Private Sub Text簡２壁外壁単位_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Text簡２壁外壁単位.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡２壁外壁単位.Focus()
             e.Handled = True
@@ -309,7 +309,7 @@ Partial Class maincad
     ''' <summary>
     ''' Same key filter and Enter rule as Text簡易重量１階長辺_KeyPress.
     ''' </summary>
-    Private Sub Text簡２壁内壁単位_KeyPress(sender As Object, e As KeyPressEventArgs) Handles 腰垂壁削除各階ToolStripMenuItem.Click, Text簡２壁内壁単位.KeyPress
+    Private Sub Text簡２壁内壁単位_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Text簡２壁内壁単位.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡２壁内壁単位.Focus()
             e.Handled = True
@@ -320,7 +320,7 @@ Partial Class maincad
     ''' <summary>
     ''' Same key filter and Enter rule as Text簡易重量１階長辺_KeyPress.
     ''' </summary>
-    Private Sub Text簡２床面積_KeyPress(sender As Object, e As KeyPressEventArgs) Handles 腰垂壁削除全階ToolStripMenuItem.Click, Text簡２床面積.KeyPress
+    Private Sub Text簡２床面積_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Text簡２床面積.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡２床面積.Focus()
             e.Handled = True
@@ -331,7 +331,7 @@ Partial Class maincad
     ''' <summary>
     ''' Same key filter and Enter rule as Text簡易重量１階長辺_KeyPress.
     ''' </summary>
-    Private Sub Text簡２床荷重_KeyPress(sender As Object, e As KeyPressEventArgs) Handles 誤差50mm未満ToolStripMenuItem.Click, 誤差100mm未満ToolStripMenuItem.Click, Text簡２床荷重.KeyPress
+    Private Sub Text簡２床荷重_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Text簡２床荷重.KeyPress
         If e.KeyChar = ControlChars.Cr Then
             Text簡２床荷重.Focus()
             e.Handled = True

@@ -6,8 +6,7 @@ Partial Public Class maincad
     ''' texts that belong to it. Each speed takes its own wall-quantity, 2nd-floor and 1st-floor
     ''' pressure strings from ma.ml.
     ''' </summary>
-    Private Sub Radio耐風基準30_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio耐風基準46.CheckedChanged, Radio耐風基準44.CheckedChanged, Radio耐風基準42.CheckedChanged, Radio耐風基準40.CheckedChanged, Radio耐風基準38.CheckedChanged, Radio耐風基準36.CheckedChanged, Radio耐風基準34.CheckedChanged, Radio耐風基準32.CheckedChanged, Radio耐風基準30.CheckedChanged, _
-    Text床採用重量2.KeyPress
+    Private Sub Radio耐風基準30_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio耐風基準46.CheckedChanged, Radio耐風基準44.CheckedChanged, Radio耐風基準42.CheckedChanged, Radio耐風基準40.CheckedChanged, Radio耐風基準38.CheckedChanged, Radio耐風基準36.CheckedChanged, Radio耐風基準34.CheckedChanged, Radio耐風基準32.CheckedChanged, Radio耐風基準30.CheckedChanged
 
         ' Marks the general settings as changed, even when the group is disabled and nothing else
         ' updates.
@@ -183,8 +182,7 @@ Partial Public Class maincad
     ''' Highlights the checked one of the two options. Both GroupBox46 and GroupBox47 must be
     ''' enabled, otherwise only the change flag is set.
     ''' </summary>
-    Private Sub Radio準６１_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio準６２.CheckedChanged, Radio準６１.CheckedChanged, _
-    Textベタ基礎外立厚.KeyPress
+    Private Sub Radio準６１_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio準６２.CheckedChanged, Radio準６１.CheckedChanged
 
         ma.mh.GaiyoSetteiCHK = True
 
@@ -202,8 +200,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Same as the handler above, for three options, which need GroupBox46 and GroupBox48 enabled.
     ''' </summary>
-    Private Sub Radio準６３_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio準６５.CheckedChanged, Radio準６４.CheckedChanged, Radio準６３.CheckedChanged, _
-     Textベタ基礎外立厚下.KeyPress
+    Private Sub Radio準６３_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio準６５.CheckedChanged, Radio準６４.CheckedChanged, Radio準６３.CheckedChanged
 
         ma.mh.GaiyoSetteiCHK = True
 
@@ -228,8 +225,7 @@ Partial Public Class maincad
     ''' Turns the damping-device name, wall-quantity boxes, buttons and labels on or off with the
     ''' checkbox.
     ''' </summary>
-    Private Sub Check制震使用_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check制震使用.CheckedChanged, _
-       Textベタ基礎内立厚.KeyPress
+    Private Sub Check制震使用_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check制震使用.CheckedChanged
 
         ma.mh.GaiyoSetteiCHK = True
 
@@ -277,8 +273,7 @@ Partial Public Class maincad
     ''' KankyoChk is set to mark that the settings window is open. Show does not wait, so these
     ''' controls stay disabled until other code turns them back on.
     ''' </summary>
-    Private Sub Kankyo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 環境設定ToolStripMenuItem.Click, _
-     Textベタ基礎厚.KeyPress
+    Private Sub Kankyo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 環境設定ToolStripMenuItem.Click
         ファイルToolStripMenuItem.Enabled = False
         読込履歴ToolStripMenuItem.Enabled = False
         編集ToolStripMenuItem.Enabled = False

@@ -12,7 +12,7 @@ Partial Public Class maincad
     ''' PrintSentakuChk the ベタ基礎 print panel is set up instead. Otherwise the calculations run and
     ''' the preview opens.
     ''' </summary>
-    Private Sub 印刷ToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStrip印刷.Click, 印刷ToolStripMenuItem.Click, Text建物高h.KeyPress
+    Private Sub 印刷ToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStrip印刷.Click, 印刷ToolStripMenuItem.Click
         Dim KojiBanngouX As Integer = 0
         Dim KojiBanngouX2 As Integer = 0
         Dim Shindo As Integer = 0

@@ -14,9 +14,6 @@ Partial Public Class maincad
     Dim tneid As Object
     Dim FileNo4 As Integer
 
-    <DllImport("User32.dll", EntryPoint:="MessageBoxTimeout", CharSet:=CharSet.Auto)>
-    Private Shared Function MessageBoxTimeout(ByVal hWnd As IntPtr, ByVal lpText As String, ByVal lpCaption As String, ByVal uType As Integer, ByVal wLanguageId As Integer, ByVal dwMilliseconds As Integer) As MsgBoxResult
-    End Function
 
     ''' <summary>
     ''' The three factor fields form a loop: Up from the first goes to the third, or to the second

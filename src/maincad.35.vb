@@ -12,27 +12,7 @@ Partial Public Class maincad
     ''' through late binding and used as a number from 1 to 20, so every sender must carry such a
     ''' Tag. 複写列数 is then zero-based, e.g. Tag 3 gives 2, the row of column C in KabeYoso.
     ''' </summary>
-    Private Sub 特殊複写Ｃ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button特殊複写Ａ.Click, _
-                                                                                                Button特殊複写Ｂ.Click, _
-                                                                                                Button特殊複写Ｃ.Click, _
-                                                                                                Button特殊複写Ｄ.Click, _
-                                                                                                Button特殊複写Ｅ.Click, _
-                                                                                                Button特殊複写Ｆ.Click, _
-                                                                                                Button特殊複写Ｇ.Click, _
-                                                                                                Button特殊複写Ｈ.Click, _
-                                                                                                Button特殊複写Ｉ.Click, _
-                                                                                                Button特殊複写Ｊ.Click, _
-                                                                                                Button特殊複写Ｋ.Click, _
-                                                                                                Button特殊複写Ｌ.Click, _
-                                                                                                Button特殊複写Ｍ.Click, _
-                                                                                                Button特殊複写Ｎ.Click, _
-                                                                                                Button特殊複写Ｏ.Click, _
-                                                                                                Button特殊複写Ｐ.Click, _
-                                                                                                Button特殊複写Ｑ.Click, _
-                                                                                                Button特殊複写Ｒ.Click, _
-                                                                                                Button特殊複写Ｓ.Click, _
-                                                                                                Button特殊複写Ｔ.Click, _
-                                                                                                Textベタ基礎内立高.KeyPress
+    Private Sub 特殊複写Ｃ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button特殊複写Ａ.Click, Button特殊複写Ｂ.Click, Button特殊複写Ｃ.Click, Button特殊複写Ｄ.Click, Button特殊複写Ｅ.Click, Button特殊複写Ｆ.Click, Button特殊複写Ｇ.Click, Button特殊複写Ｈ.Click, Button特殊複写Ｉ.Click, Button特殊複写Ｊ.Click, Button特殊複写Ｋ.Click, Button特殊複写Ｌ.Click, Button特殊複写Ｍ.Click, Button特殊複写Ｎ.Click, Button特殊複写Ｏ.Click, Button特殊複写Ｐ.Click, Button特殊複写Ｑ.Click, Button特殊複写Ｒ.Click, Button特殊複写Ｓ.Click, Button特殊複写Ｔ.Click
         複写列数 = sender.Tag - 1
         複写行 = 1000
         ' Tags 1 to 20 map to columns A to T in order. Any other Tag leaves the label text
@@ -325,7 +305,7 @@ Partial Public Class maincad
     ''' Also runs on key presses in Textベタ基礎外立長. The default button is No, so pressing Enter does
     ''' not save.
     ''' </summary>
-    Private Sub Button壁仕メモ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button壁仕メモ.Click, Textベタ基礎外立長.KeyPress
+    Private Sub Button壁仕メモ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button壁仕メモ.Click
         If MessageBox.Show(壁仕メモ保存確認一, 画面中央メッセージ, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
             ' Bounds 0 to 1 give two elements, and only element 1 is filled. Whatever reads the
             ' file must use the same two-element Object array so that the binary layout matches.

@@ -6,7 +6,7 @@ Partial Public Class maincad
     ''' (types 2, 5 and 500), walls (4), columns (6) and type 41 brace lines. Each CadData row holds
     ''' 16 values; column 0 is the type and column 8 the floor.
     ''' </summary>
-    Private Sub 全床壁柱上階複写ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 全床壁柱上階複写ToolStripMenuItem.Click, Text簡Ｒ小屋地積載.KeyPress
+    Private Sub 全床壁柱上階複写ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 全床壁柱上階複写ToolStripMenuItem.Click
         Dim j, kCount, KaisuFull, hantei, k As Integer
         ' Copying is refused when Kaidate is 0, when Kaisu is 2 with Kaidate 1, and when Kaisu is
         ' 3 with Kaidate 2.
@@ -298,7 +298,7 @@ KaisuOK12:
     ''' Deletes every type 2 row on the current floor and leaves other floors untouched. Rows are
     ''' zeroed in place, and LineCount does not change here.
     ''' </summary>
-    Private Sub 四角床全削除ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 四角床全削除ToolStripMenuItem.Click, Text簡Ｒ小屋長荷重計.KeyPress
+    Private Sub 四角床全削除ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 四角床全削除ToolStripMenuItem.Click
         Dim j, kCount As Integer
         ' Button2 makes No the default answer, so pressing Enter does not delete.
         If MessageBox.Show(ma.ml.µό(), ma.ml.kfm(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
@@ -324,7 +324,7 @@ KaisuOK12:
     ''' <summary>
     ''' Same as the type 2 delete, for type 5 rows on the current floor.
     ''' </summary>
-    Private Sub 三角床全削除ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 三角床全削除ToolStripMenuItem.Click, Text簡Ｒ小屋地荷重計.KeyPress
+    Private Sub 三角床全削除ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 三角床全削除ToolStripMenuItem.Click
         Dim j, kCount As Integer
         If MessageBox.Show(ma.ml.µϋ(), ma.ml.kfm(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
             Exit Sub
@@ -349,7 +349,7 @@ KaisuOK12:
     ''' <summary>
     ''' Same as the type 2 delete, for type 500 rows on the current floor.
     ''' </summary>
-    Private Sub 多角床全削除ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 多角床全削除ToolStripMenuItem.Click, Text簡２外荷重.KeyPress
+    Private Sub 多角床全削除ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 多角床全削除ToolStripMenuItem.Click
         Dim j, kCount As Integer
         If MessageBox.Show(ma.ml.µϊ(), ma.ml.kfm(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
             Exit Sub
@@ -375,7 +375,7 @@ KaisuOK12:
     ''' <summary>
     ''' Same as the type 2 delete, for type 10 rows on the current floor.
     ''' </summary>
-    Private Sub 小屋裏物置全削除ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 小屋裏物置全削除ToolStripMenuItem.Click, Text簡２内荷重.KeyPress
+    Private Sub 小屋裏物置全削除ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 小屋裏物置全削除ToolStripMenuItem.Click
         Dim j, kCount As Integer
         If MessageBox.Show(ma.ml.µω(), ma.ml.kfm(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
             Exit Sub

@@ -13,9 +13,7 @@ Imports KabeChk6.yagou
 
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
-    Private Sub 上削除ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 上削除ToolStripMenuItem.Click, _
-        下削除ToolStripMenuItem.Click, 左削除ToolStripMenuItem.Click, 右削除ToolStripMenuItem.Click, 全削除ToolStripMenuItem.Click, _
-        各階全削除ToolStripMenuItem.Click, 全階全削除ToolStripMenuItem.Click, Text簡２壁断荷重.KeyPress
+    Private Sub 上削除ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 上削除ToolStripMenuItem.Click, 下削除ToolStripMenuItem.Click, 左削除ToolStripMenuItem.Click, 右削除ToolStripMenuItem.Click, 全削除ToolStripMenuItem.Click, 各階全削除ToolStripMenuItem.Click, 全階全削除ToolStripMenuItem.Click
         Dim n As Integer
         Dim i As Integer
         Dim j As Integer
@@ -167,7 +165,7 @@ Partial Public Class maincad
         Me.戻るToolStripMenuItem.Enabled = False
         Me.ToolStrip戻る.Enabled = False
     End Sub
-    Private Sub バルコニーその他床全削除ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles バルコニーその他床全削除ToolStripMenuItem.Click, Text簡２壁開荷重.KeyPress
+    Private Sub バルコニーその他床全削除ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles バルコニーその他床全削除ToolStripMenuItem.Click
         Dim i As Integer
         Dim j As Integer
         If MessageBox.Show(Msg0265, Msg089, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
@@ -192,7 +190,7 @@ Partial Public Class maincad
         Me.戻るToolStripMenuItem.Enabled = False
         Me.ToolStrip戻る.Enabled = False
     End Sub
-    Private Sub 部屋線消去全削除ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 部屋線消去全削除ToolStripMenuItem.Click, Text簡２壁荷重計.KeyPress
+    Private Sub 部屋線消去全削除ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 部屋線消去全削除ToolStripMenuItem.Click
         Dim i As Integer
         Dim j As Integer
         If MessageBox.Show(Msg0266, Msg089, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
@@ -212,7 +210,7 @@ Partial Public Class maincad
         Me.戻るToolStripMenuItem.Enabled = False
         Me.ToolStrip戻る.Enabled = False
     End Sub
-    Private Sub 耐力壁全削除ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 耐力壁全削除ToolStripMenuItem.Click, Text簡２壁床面積.KeyPress
+    Private Sub 耐力壁全削除ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 耐力壁全削除ToolStripMenuItem.Click
         Dim i As Integer
         Dim j As Integer
         If MessageBox.Show(Msg0107, Msg089, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
@@ -232,7 +230,7 @@ Partial Public Class maincad
         Me.戻るToolStripMenuItem.Enabled = False
         Me.ToolStrip戻る.Enabled = False
     End Sub
-    Private Sub 準耐力壁全削除ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 準耐力壁全削除ToolStripMenuItem.Click, Text簡２壁外壁単位.KeyPress
+    Private Sub 準耐力壁全削除ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 準耐力壁全削除ToolStripMenuItem.Click
         Dim i As Integer
         Dim j As Integer
         If MessageBox.Show(Msg0021, Msg089, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub

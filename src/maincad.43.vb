@@ -4,7 +4,7 @@ Imports Microsoft.VisualBasic.PowerPacks
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
-    Private Sub 腰垂壁削除各階ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 腰垂壁削除各階ToolStripMenuItem.Click, Text簡２壁内壁単位.KeyPress
+    Private Sub 腰垂壁削除各階ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 腰垂壁削除各階ToolStripMenuItem.Click
 
         If MessageBox.Show(My.Resources.Resource_JP.Panel壁倍率1_Click_3, My.Resources.Resource_JP.言語399, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then Exit Sub
 
@@ -141,7 +141,7 @@ Partial Public Class maincad
     End Sub
 
 
-    Private Sub 腰垂壁削除全階ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 腰垂壁削除全階ToolStripMenuItem.Click, Text簡２床面積.KeyPress
+    Private Sub 腰垂壁削除全階ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 腰垂壁削除全階ToolStripMenuItem.Click
 
         If MessageBox.Show(My.Resources.Resource_JP.Panel壁倍率1_Click_3, My.Resources.Resource_JP.言語399, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then Exit Sub
 
@@ -261,7 +261,7 @@ Partial Public Class maincad
         ToolStrip戻る.Enabled = False
     End Sub
 
-    Private Sub 誤差100mm未満ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 誤差50mm未満ToolStripMenuItem.Click, 誤差100mm未満ToolStripMenuItem.Click, Text簡２床荷重.KeyPress
+    Private Sub 誤差100mm未満ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 誤差50mm未満ToolStripMenuItem.Click, 誤差100mm未満ToolStripMenuItem.Click
 
         If mh.WorkSentakuSyile <> 1 Then Exit Sub
 

@@ -3,7 +3,7 @@ Imports Microsoft.VisualBasic.PowerPacks
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
-    Private Sub 単柱全削除ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 単柱全削除ToolStripMenuItem.Click, 通し柱全削除ToolStripMenuItem.Click, 出隅柱全削除ToolStripMenuItem.Click, 入力接合金物削除ToolStripMenuItem.Click, Text簡２床長積載.KeyPress
+    Private Sub 単柱全削除ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 単柱全削除ToolStripMenuItem.Click, 通し柱全削除ToolStripMenuItem.Click, 出隅柱全削除ToolStripMenuItem.Click, 入力接合金物削除ToolStripMenuItem.Click
         Dim i As Integer
         Dim j As Integer
         ' The branch is chosen by the sender's Tag. A Tag other than 1 to 4 runs no branch and
@@ -84,7 +84,7 @@ Partial Public Class maincad
 
     End Sub
 
-    Private Sub 梁全削除ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 梁全削除ToolStripMenuItem.Click, Text簡２床長荷重計.KeyPress
+    Private Sub 梁全削除ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 梁全削除ToolStripMenuItem.Click
         Dim i As Integer
         Dim j As Integer
         If MessageBox.Show(ML.µε, ML.kfm, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
@@ -106,7 +106,7 @@ Partial Public Class maincad
 
     End Sub
 
-    Private Sub Ｘ方向Ｙ軸通り芯全削除ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Ｘ方向Ｙ軸通り芯全削除ToolStripMenuItem.Click, Ｙ方向Ｘ軸通り芯全削除ToolStripMenuItem.Click, 両方向通り芯全削除ToolStripMenuItem.Click, Text簡２床地積載.KeyPress
+    Private Sub Ｘ方向Ｙ軸通り芯全削除ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Ｘ方向Ｙ軸通り芯全削除ToolStripMenuItem.Click, Ｙ方向Ｘ軸通り芯全削除ToolStripMenuItem.Click, 両方向通り芯全削除ToolStripMenuItem.Click
         Dim i As Integer
         Dim j As Integer
         Dim SD(1000, 29) As Object
@@ -246,7 +246,7 @@ Partial Public Class maincad
 
     End Sub
 
-    Private Sub 通芯任意一括ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 通芯任意一括ToolStripMenuItem.Click, Text簡２床地荷重計.KeyPress
+    Private Sub 通芯任意一括ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 通芯任意一括ToolStripMenuItem.Click
         If MH.SinCount = 0 Then Exit Sub
         ' Sankozu tells SankozuSansyo which reference mode to open in: 10 here and 11 for
         ' coordinate entry.
@@ -289,7 +289,7 @@ Partial Public Class maincad
         SankozuSansyo.Show()
     End Sub
 
-    Private Sub 通芯座標一括ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 通芯座標一括ToolStripMenuItem.Click, Text簡１小屋面積2.KeyPress
+    Private Sub 通芯座標一括ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 通芯座標一括ToolStripMenuItem.Click
         If MH.SinCount = 0 Then Exit Sub
         MH.Sankozu = 11
         Cursor.Current = Cursors.WaitCursor
@@ -311,7 +311,7 @@ Partial Public Class maincad
         SankozuSansyo.Show()
     End Sub
 
-    Private Sub 耐力壁線設定ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 耐力壁線設定ToolStripMenuItem.Click, Text簡１小屋荷重2.KeyPress
+    Private Sub 耐力壁線設定ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 耐力壁線設定ToolStripMenuItem.Click
         Dim i As Integer
         Dim j As Integer
         If MH.SinCount = 0 Then Exit Sub

@@ -6,7 +6,7 @@ Imports Microsoft.VisualBasic.PowerPacks
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
-    Private Sub 床区画一括作成ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles 床区画一括作成ToolStripMenuItem.Click, Text簡２バ面積.KeyPress
+    Private Sub 床区画一括作成ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles 床区画一括作成ToolStripMenuItem.Click
         Dim i As Integer
         Dim f As Integer
 

@@ -6,7 +6,7 @@ Imports Microsoft.VisualBasic.CompilerServices
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
-    Private Sub 床剛性全削除ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 床剛性全削除ToolStripMenuItem.Click, 火打全削除ToolStripMenuItem.Click, Text簡２バ荷重.KeyPress
+    Private Sub 床剛性全削除ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 床剛性全削除ToolStripMenuItem.Click, 火打全削除ToolStripMenuItem.Click
         Dim i, j As Integer
 
         ' Each case below is chosen by the value of the sender's property named by ml.kff(). Any
@@ -88,7 +88,7 @@ Partial Public Class maincad
         ToolStrip戻る.Enabled = False
     End Sub
 
-    Private Sub 火打一括変換ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 火打一括変換ToolStripMenuItem.Click, Text簡２バ長積載.KeyPress
+    Private Sub 火打一括変換ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 火打一括変換ToolStripMenuItem.Click
         ' The editor is opened with Show, which is modeless. The main menus and panels are
         ' disabled so the drawing cannot be edited while it is open. Nothing in this method
         ' re-enables them.
@@ -111,7 +111,7 @@ Partial Public Class maincad
         My.Forms.zokuseihensyu.Show()
     End Sub
 
-    Private Sub 表示座標範囲外削除ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 表示座標範囲外削除ToolStripMenuItem.Click, Text簡２バ積雪荷重1.KeyPress
+    Private Sub 表示座標範囲外削除ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 表示座標範囲外削除ToolStripMenuItem.Click
         Dim i, j, YosoSakujoCount As Integer
         Dim SakujoCount As Integer = 0
         Dim Kaku3Mae As Integer = 0
@@ -288,7 +288,7 @@ Partial Public Class maincad
         ToolStrip戻る.Enabled = False
     End Sub
 
-    Private Sub 表示座標範囲線削除ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 表示座標範囲線削除ToolStripMenuItem.Click, Text簡２バ長積荷重計.KeyPress
+    Private Sub 表示座標範囲線削除ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 表示座標範囲線削除ToolStripMenuItem.Click
         If mh.KyokaiData(1, 0) <> 1000 Then
             MessageBox.Show(ml.µΗ(), ml.ғ(), MessageBoxButtons.OK, MessageBoxIcon.Asterisk, MessageBoxDefaultButton.Button1)
             Exit Sub
@@ -315,7 +315,7 @@ Partial Public Class maincad
         End If
     End Sub
 
-    Private Sub 室名リストの修正ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 室名リストの修正ToolStripMenuItem.Click, Text簡２バ積雪量.KeyPress
+    Private Sub 室名リストの修正ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 室名リストの修正ToolStripMenuItem.Click
         Dim Flag1, Flag2 As Integer
 
         Flag1 = 0

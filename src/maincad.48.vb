@@ -4,7 +4,7 @@ Partial Public Class maincad
     '------------------------------------------------------------------------------------------------
     '部屋名編集設定Click
     '------------------------------------------------------------------------------------------------
-    Private Sub Button部屋名編集設定_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button部屋名編集設定.Click, Button部屋名編集戻る.Click, Text簡２バ地積載.KeyPress
+    Private Sub Button部屋名編集設定_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button部屋名編集設定.Click, Button部屋名編集戻る.Click
         '------------------------------------------------------------------------------------------------
         Dim A$
         Dim Majide$ = "", DR$ = ""
@@ -72,7 +72,7 @@ Partial Public Class maincad
     '------------------------------------------------------------------------------------------------------------
     '柱倍率の設定
     '------------------------------------------------------------------------------------------------------------
-    Private Sub Ｌ１１０ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Ｌ１１２ToolStripMenuItem.Click, Ｌ１１０ToolStripMenuItem.Click, Text簡２バ積雪荷重2.KeyPress
+    Private Sub Ｌ１１０ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Ｌ１１２ToolStripMenuItem.Click, Ｌ１１０ToolStripMenuItem.Click
         '------------------------------------------------------------------------------------------------------------
         Select Case sender.tag
             ' The two items act as a radio pair, with L1HasiraCHK following the checked item. Any
@@ -91,7 +91,7 @@ Partial Public Class maincad
     '------------------------------------------------------------------------------------------------------------
     '               土塗壁倍率を１０以上ToolStripMenuItem_Click
     '------------------------------------------------------------------------------------------------------------
-    Private Sub 土塗壁倍率を１０以上ToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 土塗壁倍率を１０以上ToolStripMenuItem.Click, Text簡２バ地積荷重計.KeyPress
+    Private Sub 土塗壁倍率を１０以上ToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 土塗壁倍率を１０以上ToolStripMenuItem.Click
         '------------------------------------------------------------------------------------------------------------
         Dim I As Integer
         Dim Majide As String
@@ -225,7 +225,7 @@ TUTIKASKIP:
     ''' <summary>
     ''' The flag and the menu check always flip together. The message shown matches the new state.
     ''' </summary>
-    Private Sub 壁倍率05を土塗壁ToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 壁倍率05を土塗壁ToolStripMenuItem.Click, Text簡１屋根荷重.KeyPress
+    Private Sub 壁倍率05を土塗壁ToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 壁倍率05を土塗壁ToolStripMenuItem.Click
         If 壁倍率05を土塗壁ToolStripMenuItem.Checked = True Then
             TutinuriKABEChk = False
             壁倍率05を土塗壁ToolStripMenuItem.Checked = False
@@ -239,7 +239,7 @@ TUTIKASKIP:
     '------------------------------------------------------------------------------------------------------------
     '                           入力内容一覧ToolStripMenuItem_Click()
     '------------------------------------------------------------------------------------------------------------
-    Private Sub 入力内容一覧ToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 入力内容一覧ToolStripMenuItem.Click, Text簡１太陽荷重.KeyPress
+    Private Sub 入力内容一覧ToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 入力内容一覧ToolStripMenuItem.Click
         '------------------------------------------------------------------------------------------------------------
         If LineCount = 0 Then
             Exit Sub
@@ -267,7 +267,7 @@ TUTIKASKIP:
     '------------------------------------------------------------------------------------------------------------
     '               環境設定内容ToolStripMenuItem_Click()
     '------------------------------------------------------------------------------------------------------------
-    Private Sub 環境設定内容ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 環境設定内容ToolStripMenuItem.Click, 任意軸名ToolStripMenuItem.Click, デフォルトToolStripMenuItem.Click, Text簡１断熱荷重.KeyPress
+    Private Sub 環境設定内容ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 環境設定内容ToolStripMenuItem.Click, 任意軸名ToolStripMenuItem.Click, デフォルトToolStripMenuItem.Click
         '------------------------------------------------------------------------------------------------------------
         Dim A As Object
         '------------------------------------------------------------------------------------------------------------
@@ -319,7 +319,7 @@ TUTIKASKIP:
     '------------------------------------------------------------------------------------------------------------
     '補助線表示ToolStripMenuItem_Click()
     '------------------------------------------------------------------------------------------------------------
-    Private Sub 補助線表示ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 補助線表示ToolStripMenuItem.Click, Text簡１積雪荷重.KeyPress
+    Private Sub 補助線表示ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 補助線表示ToolStripMenuItem.Click
         '------------------------------------------------------------------------------------------------------------
 
         If 補助線表示ToolStripMenuItem.Checked = True Then
@@ -349,7 +349,7 @@ TUTIKASKIP:
     '------------------------------------------------------------------------------------------------------------
     'グリッド表示ToolStripMenuItem_Click()
     '------------------------------------------------------------------------------------------------------------
-    Private Sub グリッド表示ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles グリッド表示ToolStripMenuItem.Click, Text簡１積雪量.KeyPress
+    Private Sub グリッド表示ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles グリッド表示ToolStripMenuItem.Click
         '------------------------------------------------------------------------------------------------------------
         If グリッド表示ToolStripMenuItem.Checked = True Then
             グリッド表示ToolStripMenuItem.Checked = False

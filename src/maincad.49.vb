@@ -6,7 +6,7 @@ Imports VB = Microsoft.VisualBasic
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
-    Private Sub 部屋名表示ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 部屋名表示ToolStripMenuItem.Click, Text簡１荷重合計.KeyPress
+    Private Sub 部屋名表示ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 部屋名表示ToolStripMenuItem.Click
 
         If 部屋名表示ToolStripMenuItem.Checked Then
             部屋名表示ToolStripMenuItem.Checked = False
@@ -17,7 +17,7 @@ Partial Public Class maincad
 
     End Sub
 
-    Private Sub 準耐壁倍率ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles Text簡１屋根面積.KeyPress, 準耐壁倍率ToolStripMenuItem.Click
+    Private Sub 準耐壁倍率ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 準耐壁倍率ToolStripMenuItem.Click
 
         If 準耐壁倍率ToolStripMenuItem.Checked Then
             準耐壁倍率ToolStripMenuItem.Checked = False
@@ -28,7 +28,7 @@ Partial Public Class maincad
 
     End Sub
 
-    Private Sub 斜め壁表示ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 標準壁表示ToolStripMenuItem.Click, 斜め壁表示ToolStripMenuItem.Click, Text簡１小屋面積.KeyPress
+    Private Sub 斜め壁表示ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 標準壁表示ToolStripMenuItem.Click, 斜め壁表示ToolStripMenuItem.Click
 
         Select Case sender.Name
             Case Is = 1
@@ -63,7 +63,7 @@ Partial Public Class maincad
 
     End Sub
 
-    Private Sub 筋かい方向表示ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 筋かい方向表示ToolStripMenuItem.Click, Text簡１小屋荷重.KeyPress
+    Private Sub 筋かい方向表示ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 筋かい方向表示ToolStripMenuItem.Click
 
         If 筋かい方向表示ToolStripMenuItem.Checked Then
             筋かい方向表示ToolStripMenuItem.Checked = False
@@ -89,7 +89,7 @@ Partial Public Class maincad
 
     End Sub
 
-    Private Sub 仕様番号表示ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 仕様番号表示ToolStripMenuItem.Click, Text簡１小屋長積載.KeyPress
+    Private Sub 仕様番号表示ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 仕様番号表示ToolStripMenuItem.Click
 
         If 仕様番号表示ToolStripMenuItem.Checked Then
             仕様番号表示ToolStripMenuItem.Checked = False
@@ -100,7 +100,7 @@ Partial Public Class maincad
 
     End Sub
 
-    Private Sub 耐力壁仕様一覧ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 耐力壁仕様一覧ToolStripMenuItem.Click, Text簡１小屋地積載.KeyPress
+    Private Sub 耐力壁仕様一覧ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 耐力壁仕様一覧ToolStripMenuItem.Click
 
         ファイルToolStripMenuItem.Enabled = False
         読込履歴ToolStripMenuItem.Enabled = False
@@ -127,7 +127,7 @@ Partial Public Class maincad
 
     End Sub
 
-    Private Sub 階高変更低減一覧ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles Text簡１小屋長荷重計.KeyPress, 階高変更低減一覧ToolStripMenuItem.Click
+    Private Sub 階高変更低減一覧ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 階高変更低減一覧ToolStripMenuItem.Click
 
         ' With no lines there is nothing to list, so the handler returns without a message.
         If LineCount = 0 Then Exit Sub
@@ -151,7 +151,7 @@ Partial Public Class maincad
 
     End Sub
 
-    Private Sub 耐力壁配置確認ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 耐力壁配置確認ToolStripMenuItem.Click, Text簡１小屋地荷重計.KeyPress
+    Private Sub 耐力壁配置確認ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 耐力壁配置確認ToolStripMenuItem.Click
 
         Call Taiteikakuninn()
 
@@ -185,7 +185,7 @@ Partial Public Class maincad
 
 
     End Sub
-    Private Sub 直下壁柱ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 直下壁柱ToolStripMenuItem.Click, Text簡１外荷重.KeyPress
+    Private Sub 直下壁柱ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 直下壁柱ToolStripMenuItem.Click
 
         ' Every click returns to the current-storey view, whichever way the toggle goes.
         RadioButton当階.Checked = True
@@ -206,7 +206,7 @@ Partial Public Class maincad
         End If
     End Sub
 
-    Private Sub 制震金具箇所数ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 制震金具箇所数ToolStripMenuItem.Click, Text簡１内荷重.KeyPress
+    Private Sub 制震金具箇所数ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 制震金具箇所数ToolStripMenuItem.Click
 
         Sankozu = 30
         ファイルToolStripMenuItem.Enabled = False
@@ -228,7 +228,7 @@ Partial Public Class maincad
 
     End Sub
 
-    Private Sub サブパネルToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles サブパネルToolStripMenuItem.Click, サブパネルButton.Click, Text簡１壁断荷重.KeyPress
+    Private Sub サブパネルToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles サブパネルToolStripMenuItem.Click, サブパネルButton.Click
 
         If サブパネルToolStripMenuItem.Checked Then
             サブパネルToolStripMenuItem.Checked = False
@@ -241,7 +241,7 @@ Partial Public Class maincad
 
     End Sub
 
-    Private Sub 金物平面表示ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 金物Ｎ値平面表示ToolStripMenuItem.Click, 金物い平面表示無ToolStripMenuItem.Click, 金物平面表示ToolStripMenuItem.Click, 金物数量一覧ToolStripMenuItem.Click, Text簡１壁開荷重.KeyPress
+    Private Sub 金物平面表示ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 金物Ｎ値平面表示ToolStripMenuItem.Click, 金物い平面表示無ToolStripMenuItem.Click, 金物平面表示ToolStripMenuItem.Click, 金物数量一覧ToolStripMenuItem.Click
 
         Select Case sender.Name
             Case Is = 1
@@ -316,7 +316,7 @@ Partial Public Class maincad
 
     End Sub
 
-    Private Sub 一般表示ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 一般表示ToolStripMenuItem.Click, 一般バックデータ表示ToolStripMenuItem.Click, バックデータ表示ToolStripMenuItem.Click, Text簡１壁荷重計.KeyPress
+    Private Sub 一般表示ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 一般表示ToolStripMenuItem.Click, 一般バックデータ表示ToolStripMenuItem.Click, バックデータ表示ToolStripMenuItem.Click
 
         Select Case sender.Name
             Case Is = 1
@@ -345,7 +345,7 @@ Partial Public Class maincad
         End Select
     End Sub
 
-    Private Sub 床小屋裏床剛性入力時柱壁表示ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 床小屋裏床剛性入力時柱壁表示ToolStripMenuItem.Click, Text簡１壁床面積.KeyPress
+    Private Sub 床小屋裏床剛性入力時柱壁表示ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 床小屋裏床剛性入力時柱壁表示ToolStripMenuItem.Click
 
         ' In other work modes a click changes nothing, not even the check mark.
         If WorkSentakuSyile = 0 Or WorkSentakuSyile = 6 Or WorkSentakuSyile = 11 Then
@@ -358,7 +358,7 @@ Partial Public Class maincad
         End If
     End Sub
 
-    Private Sub 床剛性一覧表ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 床剛性一覧表ToolStripMenuItem.Click, Button水平構面床倍率一覧.Click, Text簡１床面積.KeyPress
+    Private Sub 床剛性一覧表ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 床剛性一覧表ToolStripMenuItem.Click, Button水平構面床倍率一覧.Click
 
         ' Returns while SankoFormChk is True. This path opens the list without locking the main
         ' screen.
@@ -368,7 +368,7 @@ Partial Public Class maincad
 
     End Sub
 
-    Private Sub 床入力時塗床表示ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 床入力時塗床表示ToolStripMenuItem.Click, Text簡１床荷重.KeyPress
+    Private Sub 床入力時塗床表示ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 床入力時塗床表示ToolStripMenuItem.Click
 
         If WorkSentakuSyile = 0 Or WorkSentakuSyile = 6 Then
             If 床入力時塗床表示ToolStripMenuItem.Checked Then
@@ -380,7 +380,7 @@ Partial Public Class maincad
         End If
     End Sub
 
-    Private Sub 小屋裏面積含床面積ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles Text簡１床長積載.KeyPress, 小屋裏面積含床面積ToolStripMenuItem.Click
+    Private Sub 小屋裏面積含床面積ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 小屋裏面積含床面積ToolStripMenuItem.Click
 
         If WorkSentakuSyile = 0 Then
             If 小屋裏面積含床面積ToolStripMenuItem.Checked Then
@@ -397,7 +397,7 @@ Partial Public Class maincad
 
     End Sub
 
-    Private Sub 床区画床剛性表示ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 床区画床剛性表示ToolStripMenuItem.Click, Text簡１床長荷重計.KeyPress
+    Private Sub 床区画床剛性表示ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 床区画床剛性表示ToolStripMenuItem.Click
 
         If 床区画床剛性表示ToolStripMenuItem.Checked Then
             床区画床剛性表示ToolStripMenuItem.Checked = False
@@ -408,7 +408,7 @@ Partial Public Class maincad
 
     End Sub
 
-    Private Sub 床剛性認識番号表示ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 床剛性認識番号表示ToolStripMenuItem.Click, Text簡１床地積載.KeyPress
+    Private Sub 床剛性認識番号表示ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 床剛性認識番号表示ToolStripMenuItem.Click
 
         If 床剛性認識番号表示ToolStripMenuItem.Checked Then
             床剛性認識番号表示ToolStripMenuItem.Checked = False
@@ -419,7 +419,7 @@ Partial Public Class maincad
 
     End Sub
 
-    Private Sub 床剛性範囲下地塗ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 床剛性範囲下地塗ToolStripMenuItem.Click, Text簡１床地荷重計.KeyPress
+    Private Sub 床剛性範囲下地塗ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 床剛性範囲下地塗ToolStripMenuItem.Click
 
         If 床剛性範囲下地塗ToolStripMenuItem.Checked Then
             床剛性範囲下地塗ToolStripMenuItem.Checked = False
@@ -430,7 +430,7 @@ Partial Public Class maincad
 
     End Sub
 
-    Private Sub 許容偏心距離表示ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 許容偏心距離表示ToolStripMenuItem.Click, Text簡ベタ基礎外立厚.KeyPress
+    Private Sub 許容偏心距離表示ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 許容偏心距離表示ToolStripMenuItem.Click
 
         ' While KyoyoHensinChk is False the click is ignored and the check mark stays as it is.
         If KyoyoHensinChk = False Then Exit Sub
@@ -443,7 +443,7 @@ Partial Public Class maincad
 
     End Sub
 
-    Private Sub 重心剛心の基点距離ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 重心剛心の基点距離ToolStripMenuItem.Click, Text簡ベタ基礎外立厚下.KeyPress
+    Private Sub 重心剛心の基点距離ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 重心剛心の基点距離ToolStripMenuItem.Click
 
         Dim kakomiPen As New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
         Dim Kakomi(4) As Integer
@@ -541,7 +541,7 @@ Partial Public Class maincad
 
     End Sub
 
-    Private Sub 表示座標範囲線表示ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 表示座標範囲線表示ToolStripMenuItem.Click, Text簡ベタ基礎内立厚.KeyPress
+    Private Sub 表示座標範囲線表示ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 表示座標範囲線表示ToolStripMenuItem.Click
 
         If 表示座標範囲線表示ToolStripMenuItem.Checked Then
             表示座標範囲線表示ToolStripMenuItem.Checked = False
@@ -552,7 +552,7 @@ Partial Public Class maincad
 
     End Sub
 
-    Private Sub 建物外周３ｍ線表示ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 建物外周３ｍ線表示ToolStripMenuItem.Click, Text簡ベタ基礎厚.KeyPress
+    Private Sub 建物外周３ｍ線表示ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 建物外周３ｍ線表示ToolStripMenuItem.Click
 
         If 建物外周３ｍ線表示ToolStripMenuItem.Checked Then
             建物外周３ｍ線表示ToolStripMenuItem.Checked = False
@@ -565,7 +565,7 @@ Partial Public Class maincad
 
     End Sub
 
-    Private Sub List室名一覧_Click(sender As System.Object, e As System.EventArgs) Handles List室名一覧.Click, Text簡ベタ基礎外立高.KeyPress
+    Private Sub List室名一覧_Click(sender As System.Object, e As System.EventArgs) Handles List室名一覧.Click
 
         ' With no selection, Situmei1 keeps its previous value.
         If List室名一覧.SelectedItem Is Nothing Then
@@ -576,7 +576,7 @@ Partial Public Class maincad
         End If
     End Sub
 
-    Private Sub List風圧_Click(sender As System.Object, e As System.EventArgs) Handles List風圧.Click, Text簡ベタ基礎外立高下.KeyPress
+    Private Sub List風圧_Click(sender As System.Object, e As System.EventArgs) Handles List風圧.Click
         ' Any click sets the flag, even one that does not change the selection.
         GaiyoSetteiCHK = True
     End Sub

@@ -173,8 +173,7 @@ Partial Public Class maincad
     Numeric３階壁率面積上.ValueChanged,
     Numeric３階壁率面積下.ValueChanged,
     Numeric３階壁率面積左.ValueChanged,
-    Numeric３階壁率面積右.ValueChanged,
-    Text簡ベタ基礎内立高.KeyPress
+    Numeric３階壁率面積右.ValueChanged
         ' While KaberituSiyoChk is True, neither the stored maximum, the colour nor the flag
         ' follows the input.
         If KaberituSiyoChk = True Then Exit Sub

@@ -6,7 +6,7 @@ Partial Public Class maincad
     '****************************************************************************************
     '*                              🌸 　床 面 積　🌸                                         *
     '****************************************************************************************
-    Private Sub Numeric床面積_ValueChanged(sender As Object, e As System.EventArgs) Handles Numeric１階申請床.ValueChanged, Numeric１階ＢＡＬ.ValueChanged, Numeric１階ＯＨ.ValueChanged, Numeric１階小屋裏.ValueChanged, Numeric１階ポーチ.ValueChanged, Numeric１階考無置換床.ValueChanged, Numeric２階申請床.ValueChanged, Numeric２階吹抜.ValueChanged, Numeric２階考無床.ValueChanged, Numeric２階考無置換床.ValueChanged, Numeric２階小屋裏.ValueChanged, Numeric２階ＯＨ.ValueChanged, Numeric２階ＢＡＬ.ValueChanged, Text簡ベタ基礎外立長.KeyPress
+    Private Sub Numeric床面積_ValueChanged(sender As Object, e As System.EventArgs) Handles Numeric１階申請床.ValueChanged, Numeric１階ＢＡＬ.ValueChanged, Numeric１階ＯＨ.ValueChanged, Numeric１階小屋裏.ValueChanged, Numeric１階ポーチ.ValueChanged, Numeric１階考無置換床.ValueChanged, Numeric２階申請床.ValueChanged, Numeric２階吹抜.ValueChanged, Numeric２階考無床.ValueChanged, Numeric２階考無置換床.ValueChanged, Numeric２階小屋裏.ValueChanged, Numeric２階ＯＨ.ValueChanged, Numeric２階ＢＡＬ.ValueChanged
         ' This is a Single, so the rounded base itself carries binary error, which is why every
         ' comparison uses a window.
         Dim sinseiBase As Single

@@ -5,7 +5,7 @@ Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub maincad_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load, Text外壁仕上重量23.KeyPress
+    Private Sub maincad_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim File_NAME As String = ""
         Dim YomikomiName As String = ""

@@ -258,7 +258,7 @@ myerr:
     ''' Also fires on each key press in Text外壁仕上重量24. Only the first open child window in this fixed
     ''' order is brought forward. The board is redrawn only when none of them is open.
     ''' </summary>
-    Private Sub maincad_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Activated, Text外壁仕上重量24.KeyPress
+    Private Sub maincad_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Activated
 
         If HelpFormChk = True Then
             HelpForm.BringToFront()
@@ -330,7 +330,7 @@ myerr:
     ''' Besides resizing, this also runs on every key press in Text外壁仕上重量25, so the whole layout and
     ''' redraw below repeat per keystroke.
     ''' </summary>
-    Private Sub maincad_Resize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Resize, Text外壁仕上重量25.KeyPress
+    Private Sub maincad_Resize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Resize
         Dim tmp As Integer = 0
         ' Int floors, so the progress panel is centred horizontally, then shifted 3 pixels left.
         Panel進捗.Left = Int((Me.Width - Panel進捗.Width) / 2 - 3)

@@ -6,7 +6,7 @@ Partial Public Class maincad
     ''' arrives here: it runs the common reset and then leaves at its case guard, so only a checked
     ''' button builds its tool panel.
     ''' </summary>
-    Private Sub RadioButtonKido_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton床入力.CheckedChanged, RadioButton壁入力.CheckedChanged, RadioButton柱入力.CheckedChanged, RadioButton梁入力.CheckedChanged, RadioButton小屋裏物置.CheckedChanged, RadioButton部屋線消去.CheckedChanged, RadioButton通り芯入力.CheckedChanged, RadioButton床面積入力.CheckedChanged, RadioButton負担.CheckedChanged, RadioButton準耐力壁.CheckedChanged, RadioButton床剛性.CheckedChanged, RadioButton耐力壁線.CheckedChanged, RadioButton面積ライン.CheckedChanged, RadioButton壁長ライン.CheckedChanged, Text外壁長2.KeyPress
+    Private Sub RadioButtonKido_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton床入力.CheckedChanged, RadioButton壁入力.CheckedChanged, RadioButton柱入力.CheckedChanged, RadioButton梁入力.CheckedChanged, RadioButton小屋裏物置.CheckedChanged, RadioButton部屋線消去.CheckedChanged, RadioButton通り芯入力.CheckedChanged, RadioButton床面積入力.CheckedChanged, RadioButton負担.CheckedChanged, RadioButton準耐力壁.CheckedChanged, RadioButton床剛性.CheckedChanged, RadioButton耐力壁線.CheckedChanged, RadioButton面積ライン.CheckedChanged, RadioButton壁長ライン.CheckedChanged
         ' While 概要 is checked, mode changes leave the screen untouched.
         If ToolStrip概要.Checked = True Then Exit Sub
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor

@@ -7,7 +7,7 @@ Partial Public Class maincad
     ''' Fills the tray lists for the printer named in the combo. PrinterName must be set before
     ''' PaperSources is read, because the sources belong to the named printer.
     ''' </summary>
-    Private Sub プリンター選択Combo_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles プリンター選択Combo.TextChanged, Text柱負担２階壁量.KeyPress
+    Private Sub プリンター選択Combo_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles プリンター選択Combo.TextChanged
         Dim i As Integer
         Dim Pins As System.Drawing.Printing.PaperSource
         Dim A As String

@@ -311,20 +311,6 @@ Partial Public Class maincad
     End Sub
 
 
-    '******************************************************************************
-    'handles Text詳細建物短辺長1.KeyPress
-    Private Sub Text詳細建物短辺長1_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles Text詳細建物短辺長1.KeyPress
-
-        If e.KeyChar = Chr(13) Then
-            Text詳細建物短辺長1.Focus()
-            e.Handled = True
-        ElseIf e.KeyChar < ma.ml.kfb() Or ma.ml.kfc() < e.KeyChar Then
-            If e.KeyChar <> ma.ml.kfd() And e.KeyChar <> ma.ml.kfe() Then
-                e.Handled = True
-            End If
-        End If
-
-    End Sub
 
 
     '******************************************************************************

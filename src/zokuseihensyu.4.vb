@@ -205,7 +205,7 @@ Partial Public Class zokuseihensyu
         ' The redraw comes last, after every flag above has been reset.
         md.Forms.maincad.GamenSaihyoji()
     End Sub
-    Private Sub kaf() Handles Text合成ゾーン１３距離.KeyPress
+    Private Sub kaf()
         Dim angleRad As Object
         Dim i As Integer
         Dim cosValue As Object

@@ -5,7 +5,7 @@ Partial Public Class zokuseihensyu
     ''' Recomputes the segment ends on every key press in the field. Val reads empty or non-numeric
     ''' text as 0, so a blank offset or adjustment adds nothing.
     ''' </summary>
-    Private Sub kag() Handles Text合成ゾーン２４種類.KeyPress
+    Private Sub kag()
         ' Only the other branch clears the offset and adjustment fields afterwards; here they keep
         ' their values for the next press.
         If mh.WWorkLine <> 0 Then
@@ -196,7 +196,7 @@ Partial Public Class zokuseihensyu
     ''' Runs on each key press in the field. Rows already converted no longer carry code 5, so
     ''' repeated presses change nothing further.
     ''' </summary>
-    Private Sub kai() Handles Text合成ゾーン２４床倍.KeyPress
+    Private Sub kai()
         For ntCdCnt = 1 To mh.LineCount
             If mh.CadData(ntCdCnt, 7) = 5 And mh.CadData(ntCdCnt, 0) = 41 Then '回転
                 ' The code is derived from column 10. For example, column 10 = 2 gives 37.
