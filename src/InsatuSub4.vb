@@ -245,7 +245,7 @@ Partial Public Class insatu
 
                 ' Val reads the label's text as a number and gives 0 for text that does not start
                 ' with one, so an empty label prints as a zero amount.
-                btv = ma.ml.lpv & Format(Val(lz.md.Forms.maincad.Label必要壁量R層.Text), ma.ml.kfa)
+                btv = ma.ml.lpv & Format(Val(My.Forms.maincad.Label必要壁量R層.Text), ma.ml.kfa)
 
                 btv = Space(10 - Len(btv)) & btv
                 sa = aa.MeasureString(btv, fnt, 1000, StrFormat)
@@ -267,7 +267,7 @@ Partial Public Class insatu
 
             ' The form's Radio簡易計算 decides whether the Kani figures or the full figures print.
             ' Both directions and both floors follow the same choice.
-            If lz.md.Forms.maincad.Radio簡易計算.Checked Then
+            If My.Forms.maincad.Radio簡易計算.Checked Then
                 btv = Format(ma.mh.KaniMitukeMensekiX(2), ma.ml.kfa)
             Else
                 btv = Format(ma.mh.MitukeMensekiX(2), ma.ml.kfa)
@@ -316,7 +316,7 @@ Partial Public Class insatu
             aa.DrawString(btv, fnt, Brushes.Black, x, y)
 
 
-            If lz.md.Forms.maincad.Radio簡易計算.Checked Then
+            If My.Forms.maincad.Radio簡易計算.Checked Then
                 btv = Format(ma.mh.KaniMitukeMensekiY(2), ma.ml.kfa)
             Else
                 btv = Format(ma.mh.MitukeMensekiY(2), ma.ml.kfa)
@@ -397,7 +397,7 @@ Partial Public Class insatu
             y = bqx + 2 - sa.Height / 2
             aa.DrawString(btv, fnt, Brushes.Black, x, y)
 
-            btv = ma.ml.lpv & Format(Val(lz.md.Forms.maincad.Label必要壁量2層.Text), ma.ml.kfa)
+            btv = ma.ml.lpv & Format(Val(My.Forms.maincad.Label必要壁量2層.Text), ma.ml.kfa)
 
             btv = Space(10 - Len(btv)) & btv
             sa = aa.MeasureString(btv, fnt, 1000, StrFormat)
@@ -415,7 +415,7 @@ Partial Public Class insatu
             aa.DrawString(btv, fnt, Brushes.Black, x, y)
         End If
 
-        If lz.md.Forms.maincad.Radio簡易計算.Checked Then
+        If My.Forms.maincad.Radio簡易計算.Checked Then
             btv = Format(ma.mh.KaniMitukeMensekiX(1), ma.ml.kfa)
         Else
             btv = Format(ma.mh.MitukeMensekiX(1), ma.ml.kfa)
@@ -461,7 +461,7 @@ Partial Public Class insatu
         y = bqx - sa.Height / 2
         aa.DrawString(btv, fnt, Brushes.Black, x, y)
 
-        If lz.md.Forms.maincad.Radio簡易計算.Checked Then
+        If My.Forms.maincad.Radio簡易計算.Checked Then
             btv = Format(ma.mh.KaniMitukeMensekiY(1), ma.ml.kfa)
         Else
             btv = Format(ma.mh.MitukeMensekiY(1), ma.ml.kfa)
@@ -539,8 +539,8 @@ Partial Public Class insatu
 
             ' The two extra note lines appear when either label's text reads as a number above
             ' zero. Non-numeric text reads as 0 and does not trigger them.
-            If (Val(lz.md.Forms.maincad.Label小屋裏重量R層.Text) > 0) Or _
-            (Val(lz.md.Forms.maincad.Label小屋裏重量2層.Text) > 0) Then
+            If (Val(My.Forms.maincad.Label小屋裏重量R層.Text) > 0) Or _
+            (Val(My.Forms.maincad.Label小屋裏重量2層.Text) > 0) Then
                 bqx = bqx + 3
                 btv = ma.ml.Μυ()
                 sa = aa.MeasureString(btv, fnt, 5000, StrFormat)
@@ -1787,7 +1787,7 @@ Partial Public Class insatu
 28:
         ' Point 28 is reached from every path above. If Check性能準耐力壁割合 on the main form is checked,
         ' or bul is False, the page ends here without the last two tables or the footnote.
-        If lz.md.Forms.maincad.Check性能準耐力壁割合.Checked Then Return
+        If My.Forms.maincad.Check性能準耐力壁割合.Checked Then Return
         If Not bul Then Return
 
         V = 9

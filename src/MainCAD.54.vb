@@ -15,13 +15,13 @@ Partial Class maincad
         Dim i As Integer = 0
 
         'MIRROR描画
-        If (ma.zu.CadData(ma.zu.LineCount, 1) <> ma.zu.CadData(ma.zu.LineCount, 3)) And
-           (Math.Abs(ma.zu.CadData(ma.zu.LineCount, 1) - ma.zu.CadData(ma.zu.LineCount, 3)) < 100) Then
+        If (ma.mh.CadData(ma.mh.LineCount, 1) <> ma.mh.CadData(ma.mh.LineCount, 3)) And
+           (Math.Abs(ma.mh.CadData(ma.mh.LineCount, 1) - ma.mh.CadData(ma.mh.LineCount, 3)) < 100) Then
             i = 1
 
             'SAME描画
-        ElseIf (ma.zu.CadData(ma.zu.LineCount, 2) <> ma.zu.CadData(ma.zu.LineCount, 4)) And
-            (Math.Abs(ma.zu.CadData(ma.zu.LineCount, 2) - ma.zu.CadData(ma.zu.LineCount, 4)) < 100) Then
+        ElseIf (ma.mh.CadData(ma.mh.LineCount, 2) <> ma.mh.CadData(ma.mh.LineCount, 4)) And
+            (Math.Abs(ma.mh.CadData(ma.mh.LineCount, 2) - ma.mh.CadData(ma.mh.LineCount, 4)) < 100) Then
             i = 2
         End If
 
@@ -33,7 +33,7 @@ Partial Class maincad
                                MessageBoxDefaultButton.Button1) <> System.Windows.Forms.DialogResult.No Then Exit Sub 'キャンセルされたとき
             ' Reusing i as the counter is harmless because the branch has already been chosen.
             For i = 0 To 15
-                ma.zu.CadData(ma.zu.LineCount, i) = 0
+                ma.mh.CadData(ma.mh.LineCount, i) = 0
             Next
             kmnclr()
             GamenSaihyoji()
@@ -44,7 +44,7 @@ Partial Class maincad
                                MessageBoxIcon.Question,
                                MessageBoxDefaultButton.Button1) <> System.Windows.Forms.DialogResult.No Then Exit Sub 'キャンセルされたとき
             For i = 0 To 15
-                ma.zu.CadData(ma.zu.LineCount, i) = 0
+                ma.mh.CadData(ma.mh.LineCount, i) = 0
             Next
             kmnclr()
             GamenSaihyoji()
@@ -59,54 +59,54 @@ Partial Class maincad
             If StartX < EndX Then
                 ' Adding 0.1 before Int absorbs float error: 12.29999 gives Int(123.0999)/10 =
                 ' 12.3. Int floors, so -1.25 gives -1.3.
-                ma.zu.CadData(ma.zu.LineCount, 1) = Int(StartX * 10 + 0.1) / 10
-                ma.zu.CadData(ma.zu.LineCount, 2) = Int(StartY * 10 + 0.1) / 10
-                ma.zu.CadData(ma.zu.LineCount, 3) = Int(EndX * 10 + 0.1) / 10
-                ma.zu.CadData(ma.zu.LineCount, 4) = Int(StartY * 10 + 0.1) / 10
+                ma.mh.CadData(ma.mh.LineCount, 1) = Int(StartX * 10 + 0.1) / 10
+                ma.mh.CadData(ma.mh.LineCount, 2) = Int(StartY * 10 + 0.1) / 10
+                ma.mh.CadData(ma.mh.LineCount, 3) = Int(EndX * 10 + 0.1) / 10
+                ma.mh.CadData(ma.mh.LineCount, 4) = Int(StartY * 10 + 0.1) / 10
             Else
-                ma.zu.CadData(ma.zu.LineCount, 1) = Int(EndX * 10 + 0.1) / 10
-                ma.zu.CadData(ma.zu.LineCount, 2) = Int(StartY * 10 + 0.1) / 10
-                ma.zu.CadData(ma.zu.LineCount, 3) = Int(StartX * 10 + 0.1) / 10
-                ma.zu.CadData(ma.zu.LineCount, 4) = Int(StartY * 10 + 0.1) / 10
+                ma.mh.CadData(ma.mh.LineCount, 1) = Int(EndX * 10 + 0.1) / 10
+                ma.mh.CadData(ma.mh.LineCount, 2) = Int(StartY * 10 + 0.1) / 10
+                ma.mh.CadData(ma.mh.LineCount, 3) = Int(StartX * 10 + 0.1) / 10
+                ma.mh.CadData(ma.mh.LineCount, 4) = Int(StartY * 10 + 0.1) / 10
             End If
         ElseIf Int(StartX * 10) / 10 = Int(EndX * 10) / 10 Then
             ' Both X values come from StartX, and the smaller Y is stored first.
             If StartY < EndY Then
-                ma.zu.CadData(ma.zu.LineCount, 1) = Int(StartX * 10 + 0.1) / 10
-                ma.zu.CadData(ma.zu.LineCount, 2) = Int(StartY * 10 + 0.1) / 10
-                ma.zu.CadData(ma.zu.LineCount, 3) = Int(StartX * 10 + 0.1) / 10
-                ma.zu.CadData(ma.zu.LineCount, 4) = Int(EndY * 10 + 0.1) / 10
+                ma.mh.CadData(ma.mh.LineCount, 1) = Int(StartX * 10 + 0.1) / 10
+                ma.mh.CadData(ma.mh.LineCount, 2) = Int(StartY * 10 + 0.1) / 10
+                ma.mh.CadData(ma.mh.LineCount, 3) = Int(StartX * 10 + 0.1) / 10
+                ma.mh.CadData(ma.mh.LineCount, 4) = Int(EndY * 10 + 0.1) / 10
             Else
-                ma.zu.CadData(ma.zu.LineCount, 1) = Int(StartX * 10 + 0.1) / 10
-                ma.zu.CadData(ma.zu.LineCount, 2) = Int(EndY * 10 + 0.1) / 10
-                ma.zu.CadData(ma.zu.LineCount, 3) = Int(StartX * 10 + 0.1) / 10
-                ma.zu.CadData(ma.zu.LineCount, 4) = Int(StartY * 10 + 0.1) / 10
+                ma.mh.CadData(ma.mh.LineCount, 1) = Int(StartX * 10 + 0.1) / 10
+                ma.mh.CadData(ma.mh.LineCount, 2) = Int(EndY * 10 + 0.1) / 10
+                ma.mh.CadData(ma.mh.LineCount, 3) = Int(StartX * 10 + 0.1) / 10
+                ma.mh.CadData(ma.mh.LineCount, 4) = Int(StartY * 10 + 0.1) / 10
             End If
         Else
             ' Ties go to X ordering; each branch stores the end with the smaller coordinate on the
             ' longer axis first.
             If Math.Abs(StartX - EndX) >= Math.Abs(StartY - EndY) Then
                 If StartX < EndX Then
-                    ma.zu.CadData(ma.zu.LineCount, 1) = Int(StartX * 10 + 0.1) / 10
-                    ma.zu.CadData(ma.zu.LineCount, 2) = Int(StartY * 10 + 0.1) / 10
-                    ma.zu.CadData(ma.zu.LineCount, 3) = Int(EndX * 10 + 0.1) / 10
-                    ma.zu.CadData(ma.zu.LineCount, 4) = Int(EndY * 10 + 0.1) / 10
+                    ma.mh.CadData(ma.mh.LineCount, 1) = Int(StartX * 10 + 0.1) / 10
+                    ma.mh.CadData(ma.mh.LineCount, 2) = Int(StartY * 10 + 0.1) / 10
+                    ma.mh.CadData(ma.mh.LineCount, 3) = Int(EndX * 10 + 0.1) / 10
+                    ma.mh.CadData(ma.mh.LineCount, 4) = Int(EndY * 10 + 0.1) / 10
                 Else
-                    ma.zu.CadData(ma.zu.LineCount, 1) = Int(EndX * 10 + 0.1) / 10
-                    ma.zu.CadData(ma.zu.LineCount, 2) = Int(EndY * 10 + 0.1) / 10
-                    ma.zu.CadData(ma.zu.LineCount, 3) = Int(StartX * 10 + 0.1) / 10
-                    ma.zu.CadData(ma.zu.LineCount, 4) = Int(StartY * 10 + 0.1) / 10
+                    ma.mh.CadData(ma.mh.LineCount, 1) = Int(EndX * 10 + 0.1) / 10
+                    ma.mh.CadData(ma.mh.LineCount, 2) = Int(EndY * 10 + 0.1) / 10
+                    ma.mh.CadData(ma.mh.LineCount, 3) = Int(StartX * 10 + 0.1) / 10
+                    ma.mh.CadData(ma.mh.LineCount, 4) = Int(StartY * 10 + 0.1) / 10
                 End If
             ElseIf StartY < EndY Then
-                ma.zu.CadData(ma.zu.LineCount, 1) = Int(StartX * 10 + 0.1) / 10
-                ma.zu.CadData(ma.zu.LineCount, 2) = Int(StartY * 10 + 0.1) / 10
-                ma.zu.CadData(ma.zu.LineCount, 3) = Int(EndX * 10 + 0.1) / 10
-                ma.zu.CadData(ma.zu.LineCount, 4) = Int(EndY * 10 + 0.1) / 10
+                ma.mh.CadData(ma.mh.LineCount, 1) = Int(StartX * 10 + 0.1) / 10
+                ma.mh.CadData(ma.mh.LineCount, 2) = Int(StartY * 10 + 0.1) / 10
+                ma.mh.CadData(ma.mh.LineCount, 3) = Int(EndX * 10 + 0.1) / 10
+                ma.mh.CadData(ma.mh.LineCount, 4) = Int(EndY * 10 + 0.1) / 10
             Else
-                ma.zu.CadData(ma.zu.LineCount, 1) = Int(EndX * 10 + 0.1) / 10
-                ma.zu.CadData(ma.zu.LineCount, 2) = Int(EndY * 10 + 0.1) / 10
-                ma.zu.CadData(ma.zu.LineCount, 3) = Int(StartX * 10 + 0.1) / 10
-                ma.zu.CadData(ma.zu.LineCount, 4) = Int(StartY * 10 + 0.1) / 10
+                ma.mh.CadData(ma.mh.LineCount, 1) = Int(EndX * 10 + 0.1) / 10
+                ma.mh.CadData(ma.mh.LineCount, 2) = Int(EndY * 10 + 0.1) / 10
+                ma.mh.CadData(ma.mh.LineCount, 3) = Int(StartX * 10 + 0.1) / 10
+                ma.mh.CadData(ma.mh.LineCount, 4) = Int(StartY * 10 + 0.1) / 10
             End If
         End If
     End Sub

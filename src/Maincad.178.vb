@@ -27,39 +27,39 @@ Partial Public Class maincad
 
         ReDim JYOU(4), JYOUstr(4)
         ' With no lines or no areas there is nothing to label, and the file is left untouched.
-        If mainform.LineCount = 0 Or mainform.Kaku3Count = 0 Then Exit Sub
+        If ma.mh.LineCount = 0 Or ma.mh.Kaku3Count = 0 Then Exit Sub
 
-        For MY = 1 To mainform.Kaku3Count
+        For MY = 1 To ma.mh.Kaku3Count
             kazu = 0
-            For j = 1 To mainform.LineCount
+            For j = 1 To ma.mh.LineCount
                 ' A row belongs to this outline only if its area number, character count and type
                 ' 5 all match.
-                If mainform.CadData(j, 9) = MY And mainform.CadData(j, 8) = mojisuu And mainform.CadData(j, 0) = 5 Then
+                If ma.mh.CadData(j, 9) = MY And ma.mh.CadData(j, 8) = mojisuu And ma.mh.CadData(j, 0) = 5 Then
                     kazu = kazu + 1
                     If kazu = 1 Then '      ' aReaの３点ピックアップしてＸＹ座標を保存する
-                        JYOU(0) = mainform.CadData(j, 1)
-                        JYOUstr(0) = mainform.CadData(j, 2)
+                        JYOU(0) = ma.mh.CadData(j, 1)
+                        JYOUstr(0) = ma.mh.CadData(j, 2)
                         ' JYOU(3) repeats the first point, but only indices 0 to 2 feed the centre
                         ' below.
-                        JYOU(3) = mainform.CadData(j, 1)
-                        JYOUstr(3) = mainform.CadData(j, 2)
+                        JYOU(3) = ma.mh.CadData(j, 1)
+                        JYOUstr(3) = ma.mh.CadData(j, 2)
                     ElseIf kazu = 2 Then
-                        JYOU(1) = mainform.CadData(j, 1)
-                        JYOUstr(1) = mainform.CadData(j, 2)
+                        JYOU(1) = ma.mh.CadData(j, 1)
+                        JYOUstr(1) = ma.mh.CadData(j, 2)
                     Else
                         ' A label is only written once at least three outline rows have been
                         ' collected, so an outline with fewer than three matching rows gets no
                         ' label.
                         If kazu = 3 Then
-                            JYOU(2) = mainform.CadData(j, 1)
-                            JYOUstr(2) = mainform.CadData(j, 2)
+                            JYOU(2) = ma.mh.CadData(j, 1)
+                            JYOUstr(2) = ma.mh.CadData(j, 2)
                         End If
 
-                        MY_STR = mainform.CadData(j, 5)
-                        mainform.SitumeiHyoji = mainform.CadData(j, 14)
+                        MY_STR = ma.mh.CadData(j, 5)
+                        ma.mh.SitumeiHyoji = ma.mh.CadData(j, 14)
                         ' When the row's flag is 1, no label is written for that row; the flag is
                         ' also stored on mainform, so it stays set after this method returns.
-                        If mainform.SitumeiHyoji = 1 Then GoTo skip12
+                        If ma.mh.SitumeiHyoji = 1 Then GoTo skip12
                         PrintLine(DxfFileNo, dxfcode.mojiPoint2)  ''  柱符号出力
                         PrintLine(DxfFileNo, dxfcode.mojiZahyouxy2)
                         PrintLine(DxfFileNo, dxfcode.mojiHeight2)
@@ -72,12 +72,12 @@ Partial Public Class maincad
                         ' width at 200 units per character so the text centres on the column. For
                         ' points 1000, 2000 and 3000, origin 500 and "C1": 2000 - 500 - 200 =
                         ' 1300.
-                        PrintLine(DxfFileNo, (((JYOU(0) + JYOU(1) + JYOU(2)) / 3 - mainform.DxfWidthX(0)) - (Len(MY_STR) * 200 / 2))) ''  c文字中心を柱頭位置にする
+                        PrintLine(DxfFileNo, (((JYOU(0) + JYOU(1) + JYOU(2)) / 3 - ma.mh.DxfWidthX(0)) - (Len(MY_STR) * 200 / 2))) ''  c文字中心を柱頭位置にする
                         PrintLine(DxfFileNo, dxfcode.mojiZahyouy2)
 
                         ' The Y centre uses the same three-point average less the origin
                         ' DxfWidthY(0), lowered by a fixed 125 units.
-                        PrintLine(DxfFileNo, (((JYOUstr(0) + JYOUstr(1) + JYOUstr(2)) / 3 - mainform.DxfWidthY(0)) - 125))
+                        PrintLine(DxfFileNo, (((JYOUstr(0) + JYOUstr(1) + JYOUstr(2)) / 3 - ma.mh.DxfWidthY(0)) - 125))
 
                         PrintLine(DxfFileNo, dxfcode.mojiHeight3)
                         PrintLine(DxfFileNo, dxfcode.mojiAngle3)
@@ -89,7 +89,7 @@ Partial Public Class maincad
                         PrintLine(DxfFileNo, MY_STR)   '' code
                         PrintLine(DxfFileNo, dxfcode.mojiTenkai2) ''ＸＹ
                         ' Type 1 ends the label with the scale record, other types with ATACho.
-                        If mainform.DxfCADType = 1 Then
+                        If ma.mh.DxfCADType = 1 Then
                             PrintLine(DxfFileNo, dxfcode.scalecode) ''ＸＹ
                         Else
                             PrintLine(DxfFileNo, dxfcode.ATACho) ''ＸＹ
@@ -125,7 +125,7 @@ END1:
 
         PrintLine(DxfFileNo, dxfcode.mojiTenkai2)
         ' Type 1 writes the shared scale record, other types write the form's mojiScale.
-        If mainform.DxfCADType = 1 Then
+        If ma.mh.DxfCADType = 1 Then
             PrintLine(DxfFileNo, dxfcode.scalecode)
         Else
             PrintLine(DxfFileNo, mojiScale)

@@ -48,103 +48,103 @@ Partial Public Class SetugoKekka
         ' one sub-flag. Codes not listed here set nothing. Flags are only ever set to True, so one
         ' matching element is enough to mark a row. Type-to-flag mapping: 1→0, 2→1, 5→2, 10→3,
         ' 4→4, 200→5, 6→6, 8→7, 9→8, 7→9, 11→10, 21→20, 51→21, 41→22, 12→23, 13→24, 14→25.
-        For intFor = 1 To mCalcKabeData.LineCount
-            If mCalcKabeData.CadData(intFor, 0) = 1 Then
+        For intFor = 1 To ma.mh.LineCount
+            If ma.mh.CadData(intFor, 0) = 1 Then
                 'セットバック形状
                 blnShutsuryoku(0) = True
-            ElseIf mCalcKabeData.CadData(intFor, 0) = 2 Then
+            ElseIf ma.mh.CadData(intFor, 0) = 2 Then
                 blnShutsuryoku(1) = True
                 ' Flags 11–14 are shared by type 2 and type 5 elements. Either type sets them, and
                 ' the four rows below cannot tell which type did.
-                If mCalcKabeData.CadData(intFor, 5) = GCom.K_TUKARITU() Then
+                If ma.mh.CadData(intFor, 5) = GCom.K_TUKARITU() Then
                     blnShutsuryoku(11) = True
-                ElseIf mCalcKabeData.CadData(intFor, 5) = GCom.K_ITHKW_X() Or _
-                       mCalcKabeData.CadData(intFor, 5) = GCom.K_ITHKW_Y() Or _
-                       mCalcKabeData.CadData(intFor, 5) = GCom.K_ITHKW_XY() Or _
-                       mCalcKabeData.CadData(intFor, 5) = GCom.K_ITHKW_BW() Or _
-                       mCalcKabeData.CadData(intFor, 5) = GCom.K_ITHKW_W() Or _
-                       mCalcKabeData.CadData(intFor, 5) = GCom.K_ITHKW_WX() Then
+                ElseIf ma.mh.CadData(intFor, 5) = GCom.K_ITHKW_X() Or _
+                       ma.mh.CadData(intFor, 5) = GCom.K_ITHKW_Y() Or _
+                       ma.mh.CadData(intFor, 5) = GCom.K_ITHKW_XY() Or _
+                       ma.mh.CadData(intFor, 5) = GCom.K_ITHKW_BW() Or _
+                       ma.mh.CadData(intFor, 5) = GCom.K_ITHKW_W() Or _
+                       ma.mh.CadData(intFor, 5) = GCom.K_ITHKW_WX() Then
                     ' Any of the six K_ITHKW_* values listed sets the same flag 12, which is shown
                     ' on a single row.
                     blnShutsuryoku(12) = True
-                ElseIf mCalcKabeData.CadData(intFor, 5) = GCom.K_ITHKW_OT() Or _
-                       mCalcKabeData.CadData(intFor, 5) = GCom.K_ITHKW_MS() Then
+                ElseIf ma.mh.CadData(intFor, 5) = GCom.K_ITHKW_OT() Or _
+                       ma.mh.CadData(intFor, 5) = GCom.K_ITHKW_MS() Then
                     blnShutsuryoku(13) = True
-                ElseIf mCalcKabeData.CadData(intFor, 5) = GCom.K_ITHKW_KK() Then
+                ElseIf ma.mh.CadData(intFor, 5) = GCom.K_ITHKW_KK() Then
                     blnShutsuryoku(14) = True
                 End If
-            ElseIf mCalcKabeData.CadData(intFor, 0) = 5 Then
+            ElseIf ma.mh.CadData(intFor, 0) = 5 Then
                 'セットバック形状
                 blnShutsuryoku(2) = True
-                If mCalcKabeData.CadData(intFor, 5) = GCom.K_TUKARITU() Then
+                If ma.mh.CadData(intFor, 5) = GCom.K_TUKARITU() Then
                     blnShutsuryoku(11) = True
-                ElseIf mCalcKabeData.CadData(intFor, 5) = GCom.K_ITHKW_X() Or _
-                       mCalcKabeData.CadData(intFor, 5) = GCom.K_ITHKW_Y() Or _
-                       mCalcKabeData.CadData(intFor, 5) = GCom.K_ITHKW_XY() Or _
-                       mCalcKabeData.CadData(intFor, 5) = GCom.K_ITHKW_BW() Or _
-                       mCalcKabeData.CadData(intFor, 5) = GCom.K_ITHKW_W() Or _
-                       mCalcKabeData.CadData(intFor, 5) = GCom.K_ITHKW_WX() Then
+                ElseIf ma.mh.CadData(intFor, 5) = GCom.K_ITHKW_X() Or _
+                       ma.mh.CadData(intFor, 5) = GCom.K_ITHKW_Y() Or _
+                       ma.mh.CadData(intFor, 5) = GCom.K_ITHKW_XY() Or _
+                       ma.mh.CadData(intFor, 5) = GCom.K_ITHKW_BW() Or _
+                       ma.mh.CadData(intFor, 5) = GCom.K_ITHKW_W() Or _
+                       ma.mh.CadData(intFor, 5) = GCom.K_ITHKW_WX() Then
                     blnShutsuryoku(12) = True
-                ElseIf mCalcKabeData.CadData(intFor, 5) = GCom.K_ITHKW_OT() Or _
-                       mCalcKabeData.CadData(intFor, 5) = GCom.K_ITHKW_MS() Then
+                ElseIf ma.mh.CadData(intFor, 5) = GCom.K_ITHKW_OT() Or _
+                       ma.mh.CadData(intFor, 5) = GCom.K_ITHKW_MS() Then
                     blnShutsuryoku(13) = True
-                ElseIf mCalcKabeData.CadData(intFor, 5) = GCom.K_ITHKW_KK() Then
+                ElseIf ma.mh.CadData(intFor, 5) = GCom.K_ITHKW_KK() Then
                     blnShutsuryoku(14) = True
                 End If
-            ElseIf mCalcKabeData.CadData(intFor, 0) = 10 Then
+            ElseIf ma.mh.CadData(intFor, 0) = 10 Then
                 '基本形状
                 blnShutsuryoku(3) = True
-            ElseIf mCalcKabeData.CadData(intFor, 0) = 11 Then
+            ElseIf ma.mh.CadData(intFor, 0) = 11 Then
                 '壁量計算除外形状
                 blnShutsuryoku(10) = True
-            ElseIf mCalcKabeData.CadData(intFor, 0) = 4 Then
+            ElseIf ma.mh.CadData(intFor, 0) = 4 Then
                 '１／２形状
                 blnShutsuryoku(4) = True
-            ElseIf mCalcKabeData.CadData(intFor, 0) = 200 Then
+            ElseIf ma.mh.CadData(intFor, 0) = 200 Then
                 '開口汎用登録形状
                 blnShutsuryoku(5) = True
-            ElseIf mCalcKabeData.CadData(intFor, 0) = 6 Then
+            ElseIf ma.mh.CadData(intFor, 0) = 6 Then
                 '耐震要素・通し柱
                 blnShutsuryoku(6) = True
-            ElseIf mCalcKabeData.CadData(intFor, 0) = 8 Then
+            ElseIf ma.mh.CadData(intFor, 0) = 8 Then
                 '耐震要素・火打ち形状
                 blnShutsuryoku(7) = True
-            ElseIf mCalcKabeData.CadData(intFor, 0) = 9 Then
+            ElseIf ma.mh.CadData(intFor, 0) = 9 Then
                 '耐震要素・小屋梁
                 blnShutsuryoku(8) = True
-            ElseIf mCalcKabeData.CadData(intFor, 0) = 7 Then
+            ElseIf ma.mh.CadData(intFor, 0) = 7 Then
                 '耐震要素・小屋梁
                 blnShutsuryoku(9) = True
-            ElseIf mCalcKabeData.CadData(intFor, 0) = 21 Then
+            ElseIf ma.mh.CadData(intFor, 0) = 21 Then
                 blnShutsuryoku(20) = True
 
                 ' Flags 31 and 32 are shared by types 21 and 51. Any column 5 value other than
                 ' K_TUKARITU, including an empty one, counts as flag 32.
-                If mCalcKabeData.CadData(intFor, 5) = GCom.K_TUKARITU() Then
+                If ma.mh.CadData(intFor, 5) = GCom.K_TUKARITU() Then
                     '通常の通り芯の場合
                     blnShutsuryoku(31) = True
                 Else
                     blnShutsuryoku(32) = True
                 End If
-            ElseIf mCalcKabeData.CadData(intFor, 0) = 51 Then
+            ElseIf ma.mh.CadData(intFor, 0) = 51 Then
                 blnShutsuryoku(21) = True
 
-                If mCalcKabeData.CadData(intFor, 5) = GCom.K_TUKARITU() Then
+                If ma.mh.CadData(intFor, 5) = GCom.K_TUKARITU() Then
                     '通常の通り芯の場合
                     blnShutsuryoku(31) = True
                 Else
                     blnShutsuryoku(32) = True
 
                 End If
-            ElseIf mCalcKabeData.CadData(intFor, 0) = 41 Then
+            ElseIf ma.mh.CadData(intFor, 0) = 41 Then
                 blnShutsuryoku(22) = True
-            ElseIf mCalcKabeData.CadData(intFor, 0) = 12 Then
+            ElseIf ma.mh.CadData(intFor, 0) = 12 Then
                 '印字
                 blnShutsuryoku(23) = True
-            ElseIf mCalcKabeData.CadData(intFor, 0) = 13 Then
+            ElseIf ma.mh.CadData(intFor, 0) = 13 Then
                 'グリッド用寸法
                 blnShutsuryoku(24) = True
-            ElseIf mCalcKabeData.CadData(intFor, 0) = 14 Then
+            ElseIf ma.mh.CadData(intFor, 0) = 14 Then
                 'グリッド符号
                 blnShutsuryoku(25) = True
             End If
@@ -584,7 +584,7 @@ Partial Public Class SetugoKekka
 
         ' These four rows test counts held on mCalcKabeData, not flags from the scan. A count
         ' above zero, meaning at least one item, draws the mark.
-        If mCalcKabeData.YSinCount > 0 Then
+        If ma.mh.YSinCount > 0 Then
             strMoji = GCom.KekkaShowHyoujiMaru() '"○"
         Else
             strMoji = ""
@@ -602,7 +602,7 @@ Partial Public Class SetugoKekka
         sngMojiY = dblTate - Int(mySizeF.Height / 2)
         myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
-        If mCalcKabeData.XSinCount > 0 Then
+        If ma.mh.XSinCount > 0 Then
             strMoji = GCom.KekkaShowHyoujiMaru() '"○"
         Else
             strMoji = ""
@@ -620,7 +620,7 @@ Partial Public Class SetugoKekka
         sngMojiY = dblTate - Int(mySizeF.Height / 2)
         myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
-        If mCalcKabeData.NanameSinCount > 0 Then
+        If ma.mh.NanameSinCount > 0 Then
             strMoji = GCom.KekkaShowHyoujiMaru() '"○"
         Else
             strMoji = ""
@@ -648,7 +648,7 @@ Partial Public Class SetugoKekka
         sngMojiY = dblTate - Int(mySizeF.Height / 2)
         myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
-        If mCalcKabeData.JusokuCount > 0 Then
+        If ma.mh.JusokuCount > 0 Then
             strMoji = GCom.KekkaShowHyoujiMaru() '"○"
         Else
             strMoji = ""
@@ -677,8 +677,8 @@ Partial Public Class SetugoKekka
         ' The set-back table is skipped only when TaiSinTokyu and TaiHuTokyu are both exactly 1.
         ' Any other value of either one draws it. The Then branch is empty on purpose, so only the
         ' Else branch does any work.
-        If mCalcKabeData.TaiSinTokyu = 1 And _
-        mCalcKabeData.TaiHuTokyu = 1 Then
+        If ma.mh.TaiSinTokyu = 1 And _
+        ma.mh.TaiHuTokyu = 1 Then
         Else
 
             ' This leaves a 34 px gap between the first table's bottom border and the set-back

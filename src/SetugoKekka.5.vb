@@ -107,7 +107,7 @@ Label_Y_Jiku_Kanou:
 
 
 
-        frmMainCAD.ProgressBar進捗.Value = 12
+        maincad.ProgressBar進捗.Value = 12
         'Y軸_独立柱通り芯
         For i = 1 To SinCount
             ' Each X-direction independent column adds its own X, with the same tolerance test
@@ -194,7 +194,7 @@ Label_X_Jiku_Kanou:
                 Next i
             Next j
         End If
-        frmMainCAD.ProgressBar進捗.Value = 14
+        maincad.ProgressBar進捗.Value = 14
         'X軸_独立壁と独立柱
         For i = 1 To SinCount
             ' Each Y-direction independent column adds its own Y to ListBox2.
@@ -355,7 +355,7 @@ Label_X_Jiku_Kanou:
 Label_nanamenashi:
 
         '統合テンシートに転記
-        frmMainCAD.ProgressBar進捗.Value = 16
+        maincad.ProgressBar進捗.Value = 16
 
         '配列にポイントをECEL行列展開
         'ECEL行列展開する統合航数を計算。
@@ -431,7 +431,7 @@ Label_nanamenashi:
 
         'ECELP柱入力
 
-        frmMainCAD.ProgressBar進捗.Value = 18
+        maincad.ProgressBar進捗.Value = 18
 
         '"8"で中空間に入力したECELP集中砂数量を集計する
         For i = 1 To LineCount

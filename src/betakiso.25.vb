@@ -40,7 +40,7 @@ On Error GoTo Label1
         ' and 建物重量選択Chk is True; the shorter one runs otherwise. Case numbers differ between the
         ' four Select blocks, so a new page has to be placed in each of them separately.
         If ma.mh.Kaidate = 0 Then
-            If Me.ma.mh.KeisanHoho = 11 And Me.ma.mh.建物重量選択Chk = True Then
+            If ma.mh.KeisanHoho = 11 And ma.mh.建物重量選択Chk = True Then
 
                 ' Full sequence for Kaidate 0: 0 cover, 1 and 2 plan sheets, 3 building weight, 4
                 ' shear (Call_Cad 1013), 5 horizontal load (1015), 6 ground pressure (1016), 7
@@ -56,7 +56,7 @@ On Error GoTo Label1
 
                         '40 ベタ基礎地盤表紙出力
                         If Me.Checkベタ基礎表紙.Checked = True Then
-                            lz.md.Forms.maincad.表紙作成(e.Graphics)
+                            My.Forms.maincad.表紙作成(e.Graphics)
                             ' The cover is the last page only when every later tick box is off. In
                             ' that case the report ends here; otherwise the next section follows.
                             If Me.Checkベタ基礎面積長さ.Checked = False And _
@@ -116,10 +116,10 @@ On Error GoTo Label1
                         ' For Kaidate 0 the plan sheets take two calls in this case: one with bix
                         ' 1 and one with bix 4.
                         If Me.Checkベタ基礎面積長さ.Checked = True Then
-                            lz.md.Forms.maincad.ヘッダー01作図(e.Graphics)
-                            lz.md.Forms.maincad.平面図凡例作図(e.Graphics)
-                            lz.md.Forms.maincad.グリッド作図(e.Graphics)
-                            lz.md.Forms.maincad.一般床作図(e.Graphics)
+                            My.Forms.maincad.ヘッダー01作図(e.Graphics)
+                            My.Forms.maincad.平面図凡例作図(e.Graphics)
+                            My.Forms.maincad.グリッド作図(e.Graphics)
+                            My.Forms.maincad.一般床作図(e.Graphics)
                             ' bix goes from 1 to 4 while bip stays at 1, so the next call runs
                             ' this case again with bix 4.
                             If bix = 1 Then
@@ -152,10 +152,10 @@ On Error GoTo Label1
                         ' Case 2 draws the four plan routines once more. It is the point where the
                         ' plan section decides whether the report ends.
                         If Me.Checkベタ基礎面積長さ.Checked = True Then
-                            lz.md.Forms.maincad.ヘッダー01作図(e.Graphics)
-                            lz.md.Forms.maincad.平面図凡例作図(e.Graphics)
-                            lz.md.Forms.maincad.グリッド作図(e.Graphics)
-                            lz.md.Forms.maincad.一般床作図(e.Graphics)
+                            My.Forms.maincad.ヘッダー01作図(e.Graphics)
+                            My.Forms.maincad.平面図凡例作図(e.Graphics)
+                            My.Forms.maincad.グリッド作図(e.Graphics)
+                            My.Forms.maincad.一般床作図(e.Graphics)
                             If Me.Checkベタ基礎建物重量.Checked = False And _
      Me.Checkベタ基礎層せん断力.Checked = False And Me.Checkベタ基礎水平荷重算定.Checked = False And _
      Me.Checkベタ基礎接地圧算定.Checked = False And Me.Checkベタ基礎基礎スラブ算定.Checked = False And _
@@ -200,7 +200,7 @@ On Error GoTo Label1
                         ' ma.keisan instead.
                         Call Me.ma.kijl()
                         If Checkベタ基礎建物重量.Checked = True Then
-                            lz.md.Forms.maincad.プリンタベタ基礎地耐力出力(e.Graphics)
+                            My.Forms.maincad.プリンタベタ基礎地耐力出力(e.Graphics)
                             If Checkベタ基礎層せん断力.Checked = False And _
          Checkベタ基礎水平荷重算定.Checked = False And _
          Checkベタ基礎接地圧算定.Checked = False And _
@@ -470,7 +470,7 @@ On Error GoTo Label1
                     ' ToolStrip. The report ends as soon as bix is 1.
                     Case 9
                         If Checkベタ基礎人通口算定.Checked = True Then
-                            lz.md.Forms.maincad.プリンタベタ基礎人通口出力(e.Graphics)
+                            My.Forms.maincad.プリンタベタ基礎人通口出力(e.Graphics)
                             If bix = 1 Then
                                 bip = 100 '印刷番号を設定
                                 bix = 1
@@ -522,7 +522,7 @@ On Error GoTo Label1
 
                         '40 ベタ基礎地盤表紙出力
                         If Me.Checkベタ基礎表紙.Checked = True Then
-                            lz.md.Forms.maincad.表紙作成(e.Graphics)
+                            My.Forms.maincad.表紙作成(e.Graphics)
                             If Me.Checkベタ基礎面積長さ.Checked = False And _
                                 Checkベタ基礎建物重量.Checked = False And _
                                 Checkベタ基礎層せん断力.Checked = False And _
@@ -575,10 +575,10 @@ On Error GoTo Label1
 
                         ' In this sequence the plans are one sheet, and bix is not changed.
                         If Me.Checkベタ基礎面積長さ.Checked = True Then
-                            lz.md.Forms.maincad.ヘッダー01作図(e.Graphics)
-                            lz.md.Forms.maincad.平面図凡例作図(e.Graphics)
-                            lz.md.Forms.maincad.グリッド作図(e.Graphics)
-                            lz.md.Forms.maincad.一般床作図(e.Graphics)
+                            My.Forms.maincad.ヘッダー01作図(e.Graphics)
+                            My.Forms.maincad.平面図凡例作図(e.Graphics)
+                            My.Forms.maincad.グリッド作図(e.Graphics)
+                            My.Forms.maincad.一般床作図(e.Graphics)
 
                             If Me.Checkベタ基礎建物重量.Checked = False And _
      Me.Checkベタ基礎層せん断力.Checked = False And Me.Checkベタ基礎水平荷重算定.Checked = False And _
@@ -625,7 +625,7 @@ On Error GoTo Label1
                         If Checkベタ基礎建物重量.Checked = True Then
                             ' The simplified weight routine is used here, in place of
                             ' プリンタベタ基礎地耐力出力 from the full sequence.
-                            lz.md.Forms.maincad.プリンタ簡易ベタ基礎地耐力出力(e.Graphics)
+                            My.Forms.maincad.プリンタ簡易ベタ基礎地耐力出力(e.Graphics)
                             If Checkベタ基礎層せん断力.Checked = False And _
          Checkベタ基礎水平荷重算定.Checked = False And _
          Checkベタ基礎接地圧算定.Checked = False And _
@@ -673,7 +673,7 @@ On Error GoTo Label1
                         If Checkベタ基礎層せん断力.Checked = True Then
                             ' Shear uses プリンタ計算量入力 here instead of Call_Cad(1013). No Graphics
                             ' object is passed to it.
-                            lz.md.Forms.maincad.プリンタ計算量入力()
+                            My.Forms.maincad.プリンタ計算量入力()
                             Call Me.ma.keisan()
                             If _
                                          Checkベタ基礎水平荷重算定.Checked = False And _
@@ -894,7 +894,7 @@ On Error GoTo Label1
                         End If
                     Case 9
                         If Checkベタ基礎人通口算定.Checked = True Then
-                            lz.md.Forms.maincad.プリンタベタ基礎人通口出力(e.Graphics)
+                            My.Forms.maincad.プリンタベタ基礎人通口出力(e.Graphics)
                             ' With bix above 1, HasMorePages is True and bip stays at 9. The call
                             ' then leaves through the Exit Sub after the Select.
                             If bix = 1 Then
@@ -934,7 +934,7 @@ On Error GoTo Label1
             ' The full sequence for Kaidate 1 is one step longer: 0 cover, 1 and 2 plans, 3 and 4
             ' building weight, 5 shear, 6 horizontal load, 7 ground pressure, 8 slab, 9 beam, 10
             ' access opening.
-            If Me.ma.mh.KeisanHoho = 11 And Me.ma.mh.建物重量選択Chk = True Then
+            If ma.mh.KeisanHoho = 11 And ma.mh.建物重量選択Chk = True Then
 
                 Select Case bip
 
@@ -946,7 +946,7 @@ On Error GoTo Label1
 
                         '40 ベタ基礎地盤表紙出力
                         If Me.Checkベタ基礎表紙.Checked = True Then
-                            lz.md.Forms.maincad.表紙作成(e.Graphics)
+                            My.Forms.maincad.表紙作成(e.Graphics)
                             If Me.Checkベタ基礎面積長さ.Checked = False And _
                                 Checkベタ基礎建物重量.Checked = False And _
                                 Checkベタ基礎層せん断力.Checked = False And _
@@ -992,10 +992,10 @@ On Error GoTo Label1
                         End If
 
                         If Me.Checkベタ基礎面積長さ.Checked = True Then
-                            lz.md.Forms.maincad.ヘッダー01作図(e.Graphics)
-                            lz.md.Forms.maincad.平面図凡例作図(e.Graphics)
-                            lz.md.Forms.maincad.グリッド作図(e.Graphics)
-                            lz.md.Forms.maincad.一般床作図(e.Graphics)
+                            My.Forms.maincad.ヘッダー01作図(e.Graphics)
+                            My.Forms.maincad.平面図凡例作図(e.Graphics)
+                            My.Forms.maincad.グリッド作図(e.Graphics)
+                            My.Forms.maincad.一般床作図(e.Graphics)
                             ' For Kaidate 1 this case draws three sheets, with bix going 1, then
                             ' 2, then 4. After that, bip moves to 2 and bix returns to 1.
                             If bix = 1 Then
@@ -1032,10 +1032,10 @@ On Error GoTo Label1
                         End If
 
                         If Me.Checkベタ基礎面積長さ.Checked = True Then
-                            lz.md.Forms.maincad.ヘッダー01作図(e.Graphics)
-                            lz.md.Forms.maincad.平面図凡例作図(e.Graphics)
-                            lz.md.Forms.maincad.グリッド作図(e.Graphics)
-                            lz.md.Forms.maincad.一般床作図(e.Graphics)
+                            My.Forms.maincad.ヘッダー01作図(e.Graphics)
+                            My.Forms.maincad.平面図凡例作図(e.Graphics)
+                            My.Forms.maincad.グリッド作図(e.Graphics)
+                            My.Forms.maincad.一般床作図(e.Graphics)
                             ' Case 2 here draws with bix 1 and then bix 2 before the end test. It
                             ' never sets bix to 4.
                             If bix = 1 Then
@@ -1087,7 +1087,7 @@ On Error GoTo Label1
 
                         Call Me.ma.keisan()
                         If Checkベタ基礎建物重量.Checked = True Then
-                            lz.md.Forms.maincad.プリンタベタ基礎地耐力出力(e.Graphics)
+                            My.Forms.maincad.プリンタベタ基礎地耐力出力(e.Graphics)
                             ' With the box on, the weight page in Case 3 always continues to bip 4
                             ' with HasMorePages True. ベタ基礎印刷NO is set to 5, one above bip.
                             bix = 1
@@ -1112,7 +1112,7 @@ On Error GoTo Label1
 
                         Call Me.ma.keisan()
                         If Checkベタ基礎建物重量.Checked = True Then
-                            lz.md.Forms.maincad.プリンタベタ基礎地耐力出力(e.Graphics)
+                            My.Forms.maincad.プリンタベタ基礎地耐力出力(e.Graphics)
                             If Checkベタ基礎層せん断力.Checked = False And _
          Checkベタ基礎水平荷重算定.Checked = False And _
          Checkベタ基礎接地圧算定.Checked = False And _
@@ -1378,7 +1378,7 @@ On Error GoTo Label1
                         End If
                     Case 10
                         If Checkベタ基礎人通口算定.Checked = True Then
-                            lz.md.Forms.maincad.プリンタベタ基礎人通口出力(e.Graphics)
+                            My.Forms.maincad.プリンタベタ基礎人通口出力(e.Graphics)
                             ' The access-opening page is the last section of this sequence, so the
                             ' report ends as soon as bix is 1.
                             If bix = 1 Then
@@ -1426,7 +1426,7 @@ On Error GoTo Label1
 
                         '40 ベタ基礎地盤表紙出力
                         If Me.Checkベタ基礎表紙.Checked = True Then
-                            lz.md.Forms.maincad.表紙作成(e.Graphics)
+                            My.Forms.maincad.表紙作成(e.Graphics)
                             If Me.Checkベタ基礎面積長さ.Checked = False And _
                                 Checkベタ基礎建物重量.Checked = False And _
                                 Checkベタ基礎層せん断力.Checked = False And _
@@ -1478,10 +1478,10 @@ On Error GoTo Label1
                         End If
 
                         If Me.Checkベタ基礎面積長さ.Checked = True Then
-                            lz.md.Forms.maincad.ヘッダー01作図(e.Graphics)
-                            lz.md.Forms.maincad.平面図凡例作図(e.Graphics)
-                            lz.md.Forms.maincad.グリッド作図(e.Graphics)
-                            lz.md.Forms.maincad.一般床作図(e.Graphics)
+                            My.Forms.maincad.ヘッダー01作図(e.Graphics)
+                            My.Forms.maincad.平面図凡例作図(e.Graphics)
+                            My.Forms.maincad.グリッド作図(e.Graphics)
+                            My.Forms.maincad.一般床作図(e.Graphics)
 
                             If Me.Checkベタ基礎建物重量.Checked = False And _
      Me.Checkベタ基礎層せん断力.Checked = False And Me.Checkベタ基礎水平荷重算定.Checked = False And _
@@ -1526,7 +1526,7 @@ On Error GoTo Label1
 
                         Call Me.ma.keisan()
                         If Checkベタ基礎建物重量.Checked = True Then
-                            lz.md.Forms.maincad.プリンタ簡易ベタ基礎地耐力出力(e.Graphics)
+                            My.Forms.maincad.プリンタ簡易ベタ基礎地耐力出力(e.Graphics)
                             If Checkベタ基礎層せん断力.Checked = False And _
          Checkベタ基礎水平荷重算定.Checked = False And _
          Checkベタ基礎接地圧算定.Checked = False And _
@@ -1572,7 +1572,7 @@ On Error GoTo Label1
 
                         Call Me.ma.keisan()
                         If Checkベタ基礎層せん断力.Checked = True Then
-                            lz.md.Forms.maincad.プリンタ計算量入力()
+                            My.Forms.maincad.プリンタ計算量入力()
                             Call Me.ma.keisan()
                             If _
                                          Checkベタ基礎水平荷重算定.Checked = False And _
@@ -1791,7 +1791,7 @@ On Error GoTo Label1
                         End If
                     Case 9
                         If Checkベタ基礎人通口算定.Checked = True Then
-                            lz.md.Forms.maincad.プリンタベタ基礎人通口出力(e.Graphics)
+                            My.Forms.maincad.プリンタベタ基礎人通口出力(e.Graphics)
                             If bix = 1 Then
                                 bip = 100 '印刷番号を設定
                                 bix = 1

@@ -55,7 +55,7 @@ Partial Public Class betakiso
         g1.PageUnit = GraphicsUnit.Millimeter
         ' Komoku(0) is refreshed from the main form's project name on every call, before the
         ' header reads it back.
-        common.Komoku(0) = My.Forms.maincad.Text工事名称.Text
+        ma.mh.Komoku(0) = My.Forms.maincad.Text工事名称.Text
 
         ' n3 and n4 are the left and top margins in millimetres. With bChu set, n1819 and n1820 up
         ' to 5 shift them: n1819 = 2 gives n3 = 18, and n1820 = 3 gives n4 = 13. Larger values
@@ -87,7 +87,7 @@ Partial Public Class betakiso
         g1.DrawString(s2, f2, Brushes.Black, xx1, yy1)
 
         '工事名称
-        s2 = common.Komoku(0)
+        s2 = ma.mh.Komoku(0)
         xx1 = n3
         yy1 = n4 - 7
         g1.DrawString(s2, f2, Brushes.Black, xx1, yy1)

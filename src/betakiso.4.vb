@@ -139,7 +139,7 @@ Partial Public Class betakiso
                 ' being left (its stored columns 12, 13, 16 and 17) with the σ labels still on
                 ' screen. Val makes "1.50" equal "1.5" and a blank equal "0", so only a numeric
                 ' change prompts a save.
-                If (Val(CommonData.Beta接地圧(bjf, 12)) <> Val(Label接地圧長期σ1.Text)) Or (Val(CommonData.Beta接地圧(bjf, 13)) <> Val(Label接地圧短期σ1.Text)) Or (Val(CommonData.Beta接地圧(bjf, 16)) <> Val(Label接地圧長期σ2.Text)) Or (Val(CommonData.Beta接地圧(bjf, 17)) <> Val(Label接地圧短期σ2.Text)) Then
+                If (Val(ma.mh.Beta接地圧(bjf, 12)) <> Val(Label接地圧長期σ1.Text)) Or (Val(ma.mh.Beta接地圧(bjf, 13)) <> Val(Label接地圧短期σ1.Text)) Or (Val(ma.mh.Beta接地圧(bjf, 16)) <> Val(Label接地圧長期σ2.Text)) Or (Val(ma.mh.Beta接地圧(bjf, 17)) <> Val(Label接地圧短期σ2.Text)) Then
                     If MessageBox.Show(MessageText.ConfirmSaveMessage(), MessageText.ConfirmCaption(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.Yes Then
                         SaveGroundPressure()
                     End If
@@ -174,14 +174,14 @@ Partial Public Class betakiso
         End If
 
         ' Each column 0 to 19 of the selected row fills one field below.
-        Text接地圧スラブ符号.Text = CommonData.Beta接地圧(bjf, 0)
+        Text接地圧スラブ符号.Text = ma.mh.Beta接地圧(bjf, 0)
         ' A stored value of 0 or blank falls back to KankyoSettei(134).
-        If Val(CommonData.Beta接地圧(bjf, 1)) = 0 Then
-            Text許容支持力度.Text = CommonData.KankyoSettei(134)
+        If Val(ma.mh.Beta接地圧(bjf, 1)) = 0 Then
+            Text許容支持力度.Text = ma.mh.KankyoSettei(134)
         Else
-            Text許容支持力度.Text = CommonData.Beta接地圧(bjf, 1)
+            Text許容支持力度.Text = ma.mh.Beta接地圧(bjf, 1)
         End If
-        If CommonData.Beta接地圧(bjf, 2) = MessageText.CheckedValue() Then
+        If ma.mh.Beta接地圧(bjf, 2) = MessageText.CheckedValue() Then
             ' Setting the opposite value first makes CheckedChanged fire even when the box already
             ' holds the target state, so its handler always runs for the loaded case.
             Check短期接地圧検討.Checked = False
@@ -191,39 +191,39 @@ Partial Public Class betakiso
             Check短期接地圧検討.Checked = False
         End If
         ' Zero or blank weights are shown as an empty box rather than a formatted zero.
-        If Val(CommonData.Beta接地圧(bjf, 3)) = 0 Then
+        If Val(ma.mh.Beta接地圧(bjf, 3)) = 0 Then
             Text接地圧上屋重量1.Text = ""
         Else
-            Text接地圧上屋重量1.Text = Format(Val(CommonData.Beta接地圧(bjf, 3)), MessageText.WeightFormat())
+            Text接地圧上屋重量1.Text = Format(Val(ma.mh.Beta接地圧(bjf, 3)), MessageText.WeightFormat())
         End If
-        If Val(CommonData.Beta接地圧(bjf, 4)) = 0 Then
+        If Val(ma.mh.Beta接地圧(bjf, 4)) = 0 Then
             Text接地圧上屋重量2.Text = ""
         Else
-            Text接地圧上屋重量2.Text = Format(Val(CommonData.Beta接地圧(bjf, 4)), MessageText.WeightFormat())
+            Text接地圧上屋重量2.Text = Format(Val(ma.mh.Beta接地圧(bjf, 4)), MessageText.WeightFormat())
         End If
-        Label接地圧基礎重量.Text = CommonData.Beta接地圧(bjf, 5)
-        Text接地圧スラブ厚.Text = CommonData.Beta接地圧(bjf, 6)
-        Label接地圧重量合計1.Text = CommonData.Beta接地圧(bjf, 7)
-        Label接地圧重量合計2.Text = CommonData.Beta接地圧(bjf, 8)
-        Label接地圧Whe.Text = CommonData.Beta接地圧(bjf, 9)
-        Label接地圧Whw.Text = CommonData.Beta接地圧(bjf, 10)
-        Label接地圧Wh.Text = CommonData.Beta接地圧(bjf, 11)
-        Label接地圧長期σ1.Text = CommonData.Beta接地圧(bjf, 12)
-        Label接地圧短期σ1.Text = CommonData.Beta接地圧(bjf, 13)
-        Label長期接地圧検討1.Text = CommonData.Beta接地圧(bjf, 14)
-        Label短期接地圧検討1.Text = CommonData.Beta接地圧(bjf, 15)
-        Label接地圧長期σ2.Text = CommonData.Beta接地圧(bjf, 16)
-        Label接地圧短期σ2.Text = CommonData.Beta接地圧(bjf, 17)
-        Label長期接地圧検討2.Text = CommonData.Beta接地圧(bjf, 18)
-        Label短期接地圧検討2.Text = CommonData.Beta接地圧(bjf, 19)
+        Label接地圧基礎重量.Text = ma.mh.Beta接地圧(bjf, 5)
+        Text接地圧スラブ厚.Text = ma.mh.Beta接地圧(bjf, 6)
+        Label接地圧重量合計1.Text = ma.mh.Beta接地圧(bjf, 7)
+        Label接地圧重量合計2.Text = ma.mh.Beta接地圧(bjf, 8)
+        Label接地圧Whe.Text = ma.mh.Beta接地圧(bjf, 9)
+        Label接地圧Whw.Text = ma.mh.Beta接地圧(bjf, 10)
+        Label接地圧Wh.Text = ma.mh.Beta接地圧(bjf, 11)
+        Label接地圧長期σ1.Text = ma.mh.Beta接地圧(bjf, 12)
+        Label接地圧短期σ1.Text = ma.mh.Beta接地圧(bjf, 13)
+        Label長期接地圧検討1.Text = ma.mh.Beta接地圧(bjf, 14)
+        Label短期接地圧検討1.Text = ma.mh.Beta接地圧(bjf, 15)
+        Label接地圧長期σ2.Text = ma.mh.Beta接地圧(bjf, 16)
+        Label接地圧短期σ2.Text = ma.mh.Beta接地圧(bjf, 17)
+        Label長期接地圧検討2.Text = ma.mh.Beta接地圧(bjf, 18)
+        Label短期接地圧検討2.Text = ma.mh.Beta接地圧(bjf, 19)
         ' The second σ pair is blanked when Kaidate is 0. It is also blanked when Kaidate is 1 and
         ' both floor-area fields of the active main-form set are equal. KeisanHoho = 11 together
         ' with 建物重量選択Chk selects the 地耐力 set, otherwise the 簡地耐力 set, as in the checks below.
-        If CommonData.Kaidate = 0 Then
+        If ma.mh.Kaidate = 0 Then
             Label接地圧長期σ2.Text = "" : Label接地圧短期σ2.Text = ""
-        ElseIf CommonData.Kaidate = 1 Then
+        ElseIf ma.mh.Kaidate = 1 Then
 
-            If CommonData.KeisanHoho = 11 And CommonData.建物重量選択Chk = True Then
+            If ma.mh.KeisanHoho = 11 And ma.mh.建物重量選択Chk = True Then
                 If maincad.Text地耐力床面1.Text = maincad.Text地耐力床面2.Text Then
                     Label接地圧長期σ2.Text = "" : Label接地圧短期σ2.Text = ""
                 End If
@@ -240,8 +240,8 @@ Partial Public Class betakiso
         If bil = False Then
             If bin = 0 Then
                 bin = 1
-                If CommonData.KeisanHoho = 11 And CommonData.建物重量選択Chk = True Then
-                    If CommonData.Kaidate = 0 Then
+                If ma.mh.KeisanHoho = 11 And ma.mh.建物重量選択Chk = True Then
+                    If ma.mh.Kaidate = 0 Then
                         ' A weight is compared only when both it and the main-form value are above
                         ' zero. A blank field reads as 0 through Val and is skipped.
                         If Val(Text接地圧上屋重量1.Text) > 0 And Val(maincad.Text地耐力上屋平家.Text) > 0 Then
@@ -252,7 +252,7 @@ Partial Public Class betakiso
                                 GoTo label_14
                             End If
                         End If
-                    ElseIf CommonData.Kaidate = 1 Then
+                    ElseIf ma.mh.Kaidate = 1 Then
                         If Val(Text接地圧上屋重量1.Text) > 0 And Val(maincad.Text地耐力上屋その他.Text) > 0 Then
                             If Val(Text接地圧上屋重量1.Text) <> Val(maincad.Text地耐力上屋その他.Text) Then
                                 MessageBox.Show(MessageText.UpperWeightMismatchMessage(), MessageText.WarningCaption(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
@@ -267,14 +267,14 @@ Partial Public Class betakiso
                         End If
                     End If
                 Else
-                    If CommonData.Kaidate = 0 Then
+                    If ma.mh.Kaidate = 0 Then
                         If Val(Text接地圧上屋重量1.Text) > 0 And Val(maincad.Text簡地耐力上屋平家.Text) > 0 Then
                             If Val(Text接地圧上屋重量1.Text) <> Val(maincad.Text簡地耐力上屋平家.Text) Then
                                 MessageBox.Show(MessageText.SimpleUpperWeightMismatchMessage(), MessageText.WarningCaption(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                                 GoTo label_14
                             End If
                         End If
-                    ElseIf CommonData.Kaidate = 1 Then
+                    ElseIf ma.mh.Kaidate = 1 Then
                         If Val(Text接地圧上屋重量1.Text) > 0 And Val(maincad.Text簡地耐力上屋その他.Text) > 0 Then
                             If Val(Text接地圧上屋重量1.Text) <> Val(maincad.Text簡地耐力上屋その他.Text) Then
                                 MessageBox.Show(MessageText.SimpleUpperWeightMismatchMessage(), MessageText.WarningCaption(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
@@ -299,24 +299,24 @@ label_14:
                 Label接地圧基礎重量.Text = ""
                 Label接地圧重量合計1.Text = ""
                 Label接地圧重量合計2.Text = ""
-                CommonData.Beta接地圧(bjf, 3) = ""
-                CommonData.Beta接地圧(bjf, 4) = ""
-                CommonData.Beta接地圧(bjf, 5) = ""
-                CommonData.Beta接地圧(bjf, 7) = ""
-                CommonData.Beta接地圧(bjf, 8) = ""
+                ma.mh.Beta接地圧(bjf, 3) = ""
+                ma.mh.Beta接地圧(bjf, 4) = ""
+                ma.mh.Beta接地圧(bjf, 5) = ""
+                ma.mh.Beta接地圧(bjf, 7) = ""
+                ma.mh.Beta接地圧(bjf, 8) = ""
 label_15:
                 ' This runs whether or not the weights were just cleared. Both loads must be above
                 ' zero, so a blank or zero on either side never warns. On a mismatch, columns 9 to
                 ' 11 are cleared.
-                If (CommonData.Beta接地圧(bjf, 2) = MessageText.CheckedValue()) And (Val(CommonData.Beta水平荷重(63)) > 0) And (Val(CommonData.Beta接地圧(bjf, 11)) > 0) Then
-                    If Val(CommonData.Beta水平荷重(63)) <> Val(CommonData.Beta接地圧(bjf, 11)) Then
+                If (ma.mh.Beta接地圧(bjf, 2) = MessageText.CheckedValue()) And (Val(ma.mh.Beta水平荷重(63)) > 0) And (Val(ma.mh.Beta接地圧(bjf, 11)) > 0) Then
+                    If Val(ma.mh.Beta水平荷重(63)) <> Val(ma.mh.Beta接地圧(bjf, 11)) Then
                         MessageBox.Show(MessageText.HorizontalLoadMismatchMessage(), MessageText.WarningCaption(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                         Label接地圧Whe.Text = ""
                         Label接地圧Whw.Text = ""
                         Label接地圧Wh.Text = ""
-                        CommonData.Beta接地圧(bjf, 9) = ""
-                        CommonData.Beta接地圧(bjf, 10) = ""
-                        CommonData.Beta接地圧(bjf, 11) = ""
+                        ma.mh.Beta接地圧(bjf, 9) = ""
+                        ma.mh.Beta接地圧(bjf, 10) = ""
+                        ma.mh.Beta接地圧(bjf, 11) = ""
                     End If
                 End If
             Else

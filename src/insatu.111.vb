@@ -80,12 +80,12 @@ Partial Public Class insatu
                 If bul Then
                     Check準耐力壁等仕様.Checked = True
                 End If
-                If Common.Globals.KeisanHoho = 11 Then
+                If ma.mh.KeisanHoho = 11 Then
                     Check地震時壁量係数.Checked = True
                 End If
                 Check壁量計算.Checked = True
                 Check14床面積.Checked = True
-                If Common.Globals.KeisanHoho = 11 Then
+                If ma.mh.KeisanHoho = 11 Then
                     Check面積壁長ライン図.Checked = True
                 End If
                 Radio原点ＤＦ.Checked = True
@@ -101,7 +101,7 @@ Partial Public Class insatu
                 Check隅角部.Enabled = False
                 Check壁直下率.Enabled = False
 
-                If My.Forms.maincad.Radio枠組壁工法.Checked And Common.Globals.KeisanHoho = 12 And Common.Globals.建物重量選択3Chk = 1 Then
+                If My.Forms.maincad.Radio枠組壁工法.Checked And ma.mh.KeisanHoho = 12 And ma.mh.建物重量選択3Chk = 1 Then
                     Check壁量係数計算.Enabled = True
                     Check壁量係数計算.Checked = True
                 Else
@@ -183,12 +183,12 @@ Partial Public Class insatu
                 If Check柱の小径.Enabled Then Check柱の小径.Checked = True
                 ' The performance display page is preselected only for KeisanHoho 11 with
                 ' TaiSinTokyu of 2 or more, or TaiHuTokyu equal to 2.
-                If Check性能表示印刷.Enabled AndAlso (Common.Globals.KeisanHoho = 11 And (Common.Globals.TaiSinTokyu >= 2 Or Common.Globals.TaiHuTokyu = 2)) Then Check性能表示印刷.Checked = True
+                If Check性能表示印刷.Enabled AndAlso (ma.mh.KeisanHoho = 11 And (ma.mh.TaiSinTokyu >= 2 Or ma.mh.TaiHuTokyu = 2)) Then Check性能表示印刷.Checked = True
 
                 ' This must stay after the "if enabled then check" lines above, because with no
                 ' axes those sections have to end up unchecked and disabled, whatever was checked
                 ' a moment earlier.
-                If Common.Globals.SinCount = 0 Then
+                If ma.mh.SinCount = 0 Then
 
                     Check軸組Ｘ方向.Checked = False
                     Check軸組Ｘ方向.Enabled = False
@@ -201,7 +201,7 @@ Partial Public Class insatu
                     Label3.Enabled = False
                     Text軸組Ｙ方向Ｘ名.Enabled = False
                 End If
-                If Common.Globals.NanameSinCount = 0 Then
+                If ma.mh.NanameSinCount = 0 Then
                     Check軸組斜め方向.Checked = False
                     Check軸組斜め方向.Enabled = False
                     Check軸組斜め方向.BackColor = Color.FromKnownColor(KnownColor.Control)
@@ -216,7 +216,7 @@ Partial Public Class insatu
 
                 ' The column load area drawing is preselected only when KeisanHoho is 11, at least
                 ' one column load area exists, and the main form asks for it.
-                If Common.Globals.KeisanHoho = 11 And Common.Globals.HasiraHutanCount > 0 And My.Forms.maincad.Check柱負担5印刷.Checked Then
+                If ma.mh.KeisanHoho = 11 And ma.mh.HasiraHutanCount > 0 And My.Forms.maincad.Check柱負担5印刷.Checked Then
                     Check柱負担面積図.Checked = True
                     GroupBox8.Enabled = True
                 End If
@@ -235,12 +235,12 @@ Partial Public Class insatu
 
             ' The empty branch means 準耐力壁等仕様 is checked only when KeisanHoho is not 21 and bul is
             ' True.
-            If Common.Globals.KeisanHoho = 21 Or bul = False Then
+            If ma.mh.KeisanHoho = 21 Or bul = False Then
             Else
                 Check準耐力壁等仕様.Checked = True
             End If
 
-            If Common.Globals.KeisanHoho = 11 Then
+            If ma.mh.KeisanHoho = 11 Then
                 Check地震時壁量係数.Checked = True
                 Check面積壁長ライン図.Checked = True
             End If
@@ -259,7 +259,7 @@ Partial Public Class insatu
             ' otherwise it is always preselected.
             If Check立面図.Enabled Then
                 If My.Forms.maincad.Radio精算面積.Checked Then
-                    If Common.Globals.DxfDataXcount > 0 And Common.Globals.DxfDataYcount > 0 Then
+                    If ma.mh.DxfDataXcount > 0 And ma.mh.DxfDataYcount > 0 Then
                         Check立面図.Checked = True
                     End If
                 Else
@@ -283,7 +283,7 @@ Partial Public Class insatu
                 Check壁量計算.Checked = False
                 Check柱負担面積図.Enabled = False
                 Check柱負担面積図.Checked = False
-                If My.Forms.maincad.Radio枠組壁工法.Checked And Common.Globals.KeisanHoho = 12 And Common.Globals.建物重量選択3Chk = 1 Then
+                If My.Forms.maincad.Radio枠組壁工法.Checked And ma.mh.KeisanHoho = 12 And ma.mh.建物重量選択3Chk = 1 Then
                     Check壁量係数計算.Checked = False
                 End If
 
@@ -423,9 +423,9 @@ Partial Public Class insatu
 
         If Check日付印刷.Checked = True Then
             ' DATEinsatuCHK is 1 while dates print and 0 otherwise.
-            Common.Globals.DATEinsatuCHK = 1
+            ma.mh.DATEinsatuCHK = 1
         Else
-            Common.Globals.DATEinsatuCHK = 0
+            ma.mh.DATEinsatuCHK = 0
         End If
 
 
@@ -532,7 +532,7 @@ Partial Public Class insatu
     Private Sub Check床倍率印刷_CheckedChanged(sender As Object, e As EventArgs) Handles Check床倍率印刷.CheckedChanged
 
         ' For KeisanHoho 12 the controls keep their current state and brl is left unchanged.
-        If Common.Globals.KeisanHoho = 12 Then
+        If ma.mh.KeisanHoho = 12 Then
             Exit Sub
         End If
         If My.Forms.maincad.Radio軸組工法.Checked Then

@@ -43,11 +43,11 @@ Partial Public Class insatu
 
         btDataMax = 0
 
-        If Form1.myCAD.LineCount <= 0 Then Exit Sub
-        For j = 1 To Form1.myCAD.LineCount
-            If Form1.myCAD.CadData(j, 0) = 8 Then       'CAD図形データの種類ｱ が 8:'レイヤーならば
+        If ma.mh.LineCount <= 0 Then Exit Sub
+        For j = 1 To ma.mh.LineCount
+            If ma.mh.CadData(j, 0) = 8 Then       'CAD図形データの種類ｱ が 8:'レイヤーならば
                 '<'レイヤー名をリストボックス4に追加
-                ListBox4.Items.Add(Form1.myCAD.CadData(j, 2) + 500000 & Form1.textUtil.FieldSeparator() & (400000 - (Form1.myCAD.CadData(j, 1) + 200000)) & Form1.textUtil.FieldSeparator() & Val(Form1.myCAD.CadData(j, 9)) & Form1.textUtil.FieldSeparator() & Val(Form1.myCAD.CadData(j, 10)) & Form1.textUtil.FieldSeparator() & Val(Form1.myCAD.CadData(j, 11)))
+                ListBox4.Items.Add(ma.mh.CadData(j, 2) + 500000 & Form1.textUtil.FieldSeparator() & (400000 - (ma.mh.CadData(j, 1) + 200000)) & Form1.textUtil.FieldSeparator() & Val(ma.mh.CadData(j, 9)) & Form1.textUtil.FieldSeparator() & Val(ma.mh.CadData(j, 10)) & Form1.textUtil.FieldSeparator() & Val(ma.mh.CadData(j, 11)))
             End If
         Next
         If ListBox4.Items.Count <= 0 Then Exit Sub

@@ -27,7 +27,7 @@ Partial Public Class insatu
         brush = New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))
         '--------------------------------------------------------------------
         fontSize = 9
-        fnt = New Font(Mainmenu.InsatuFont, fontSize, FontStyle.Regular)
+        fnt = New Font(ma.mh.InsatuFont, fontSize, FontStyle.Regular)
 
         Dim x, y As Single
         Dim sf As StringFormat = New StringFormat()
@@ -37,60 +37,60 @@ Partial Public Class insatu
         On Error GoTo ERR_MSG1
 
         fontSize = 12
-        fnt = New Font(Mainmenu.InsatuFont, fontSize, FontStyle.Regular)
+        fnt = New Font(ma.mh.InsatuFont, fontSize, FontStyle.Regular)
         btv = ML.lhp
         ' The 5000 layout width keeps these labels on one line, so the measured width is the
         ' single-line width used for centring.
         Dim txtSize As SizeF = g.MeasureString(btv, fnt, 5000, sf)
         ' This centres the title across the 180-wide table, so a title 60 wide starts at PLeft +
         ' 60.
-        x = Mainmenu.PLeft + (180 - txtSize.Width) / 2
-        y = Mainmenu.PTop + 2
+        x = ma.mh.PLeft + (180 - txtSize.Width) / 2
+        y = ma.mh.PTop + 2
         g.DrawString(btv, fnt, Brushes.Black, x, y)
 
         fontSize = 9
-        fnt = New Font(Mainmenu.InsatuFont, fontSize, FontStyle.Regular)
+        fnt = New Font(ma.mh.InsatuFont, fontSize, FontStyle.Regular)
 
         linePen.Width = 0.1
         ' bqx is the running vertical position. bqy keeps the top of the current box for its side
         ' borders.
-        bqx = Mainmenu.PTop + 10
+        bqx = ma.mh.PTop + 10
         bqy = bqx
         linePen.Width = 0.3
-        g.DrawLine(linePen, Mainmenu.PLeft, bqx, Mainmenu.PLeft + 180, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft, bqx, ma.mh.PLeft + 180, bqx)
         linePen.Width = 0.1
         bqx += 3
         btv = ML.kfx
         txtSize = g.MeasureString(btv, fnt, 5000, sf)
-        x = Mainmenu.PLeft + 12.5 - txtSize.Width / 2
+        x = ma.mh.PLeft + 12.5 - txtSize.Width / 2
         y = bqx - txtSize.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, x, y)
         btv = ML.kfw
         txtSize = g.MeasureString(btv, fnt, 5000, sf)
-        x = Mainmenu.PLeft + 37.5 - txtSize.Width / 2
+        x = ma.mh.PLeft + 37.5 - txtSize.Width / 2
         y = bqx - txtSize.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, x, y)
         btv = ML.lqa
         txtSize = g.MeasureString(btv, fnt, 5000, sf)
-        x = Mainmenu.PLeft + 65 - txtSize.Width / 2
+        x = ma.mh.PLeft + 65 - txtSize.Width / 2
         y = bqx - txtSize.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, x, y)
         btv = ML.lqb
         txtSize = g.MeasureString(btv, fnt, 5000, sf)
-        x = Mainmenu.PLeft + 95 - txtSize.Width / 2
+        x = ma.mh.PLeft + 95 - txtSize.Width / 2
         y = bqx - txtSize.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, x, y)
         btv = ML.lhp
         txtSize = g.MeasureString(btv, fnt, 5000, sf)
         ' Text in the last column starts 5 right of the divider at 110 instead of being centred.
-        x = Mainmenu.PLeft + 115 'カウントは頭部分の左側から！！
+        x = ma.mh.PLeft + 115 'カウントは頭部分の左側から！！
         y = bqx - txtSize.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, x, y)
 
         bqx += 3
         btv = ML.lqc
         txtSize = g.MeasureString(btv, fnt, 5000, sf)
-        x = Mainmenu.PLeft + 115
+        x = ma.mh.PLeft + 115
         y = bqx - txtSize.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, x, y)
         bqx += 3
@@ -98,45 +98,45 @@ Partial Public Class insatu
         ' wide.
         btv = ML.Ρ
         txtSize = g.MeasureString(btv, fnt, 5000, sf)
-        x = Mainmenu.PLeft + 12.5 - txtSize.Width / 2
+        x = ma.mh.PLeft + 12.5 - txtSize.Width / 2
         y = bqx - txtSize.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, x, y)
-        x = Mainmenu.PLeft + 37.5 - txtSize.Width / 2
+        x = ma.mh.PLeft + 37.5 - txtSize.Width / 2
         y = bqx - txtSize.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, x, y)
         btv = ML.lqd
         txtSize = g.MeasureString(btv, fnt, 5000, sf)
-        x = Mainmenu.PLeft + 65 - txtSize.Width / 2
+        x = ma.mh.PLeft + 65 - txtSize.Width / 2
         y = bqx - txtSize.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, x, y)
-        x = Mainmenu.PLeft + 95 - txtSize.Width / 2
+        x = ma.mh.PLeft + 95 - txtSize.Width / 2
         y = bqx - txtSize.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, x, y)
         btv = ML.lqe
         txtSize = g.MeasureString(btv, fnt, 5000, sf)
-        x = Mainmenu.PLeft + 115
+        x = ma.mh.PLeft + 115
         y = bqx - txtSize.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, x, y)
 
         bqx += 3
         btv = ML.lqf
         txtSize = g.MeasureString(btv, fnt, 5000, sf)
-        x = Mainmenu.PLeft + 65 - txtSize.Width / 2
+        x = ma.mh.PLeft + 65 - txtSize.Width / 2
         y = bqx - txtSize.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, x, y)
-        x = Mainmenu.PLeft + 95 - txtSize.Width / 2
+        x = ma.mh.PLeft + 95 - txtSize.Width / 2
         y = bqx - txtSize.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, x, y)
         btv = ML.lqg
         txtSize = g.MeasureString(btv, fnt, 5000, sf)
-        x = Mainmenu.PLeft + 115
+        x = ma.mh.PLeft + 115
         y = bqx - txtSize.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, x, y)
 
         bqx += 3
         btv = ML.lqh
         txtSize = g.MeasureString(btv, fnt, 5000, sf)
-        x = Mainmenu.PLeft + 115
+        x = ma.mh.PLeft + 115
         y = bqx - txtSize.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, x, y)
 
@@ -148,18 +148,18 @@ Partial Public Class insatu
             ' Each row is 6 units tall: the rule, 3 down to the text's vertical centre, then 3
             ' more to the next rule.
             bqx += 3
-            g.DrawLine(linePen, Mainmenu.PLeft, bqx, Mainmenu.PLeft + 180, bqx)
+            g.DrawLine(linePen, ma.mh.PLeft, bqx, ma.mh.PLeft + 180, bqx)
             bqx += 3
             btv = Format(Val(bui(i, 0)), ML.lqi)
             txtSize = g.MeasureString(btv, fnt, 5000, sf)
             ' Heights are right-aligned 5 units inside their column edges at 25 and 50.
-            x = Mainmenu.PLeft + 20 - txtSize.Width
+            x = ma.mh.PLeft + 20 - txtSize.Width
             y = bqx - txtSize.Height / 2
             g.DrawString(btv, fnt, Brushes.Black, x, y)
 
             btv = Format(Val(bui(i, 1)), ML.lqi)
             txtSize = g.MeasureString(btv, fnt, 5000, sf)
-            x = Mainmenu.PLeft + 45 - txtSize.Width
+            x = ma.mh.PLeft + 45 - txtSize.Width
             y = bqx - txtSize.Height / 2
             g.DrawString(btv, fnt, Brushes.Black, x, y)
             ' Only a value of exactly 1 shows ML.lqj, and empty or non-numeric text counts as 0.
@@ -169,7 +169,7 @@ Partial Public Class insatu
                 btv = ML.lqk
             End If
             txtSize = g.MeasureString(btv, fnt, 5000, sf)
-            x = Mainmenu.PLeft + 65 - txtSize.Width / 2
+            x = ma.mh.PLeft + 65 - txtSize.Width / 2
             y = bqx - txtSize.Height / 2
             g.DrawString(btv, fnt, Brushes.Black, x, y)
             If Val(bui(i, 3)) = 1 Then
@@ -178,7 +178,7 @@ Partial Public Class insatu
                 btv = ML.lqk
             End If
             txtSize = g.MeasureString(btv, fnt, 5000, sf)
-            x = Mainmenu.PLeft + 95 - txtSize.Width / 2
+            x = ma.mh.PLeft + 95 - txtSize.Width / 2
             y = bqx - txtSize.Height / 2
             g.DrawString(btv, fnt, Brushes.Black, x, y)
 
@@ -196,7 +196,7 @@ Partial Public Class insatu
                 btv = ML.lql
             End If
             txtSize = g.MeasureString(btv, fnt, 5000, sf)
-            x = Mainmenu.PLeft + 145 - txtSize.Width / 2
+            x = ma.mh.PLeft + 145 - txtSize.Width / 2
             y = bqx - txtSize.Height / 2
             g.DrawString(btv, fnt, Brushes.Black, x, y)
         Next
@@ -206,34 +206,34 @@ Partial Public Class insatu
         ' only then; bqy still holds the top rule. The dividers at 25, 50, 80 and 110 enclose the
         ' centres 12.5, 37.5, 65 and 95 used above.
         linePen.Width = 0.3
-        g.DrawLine(linePen, Mainmenu.PLeft, bqx, Mainmenu.PLeft + 180, bqx)
-        g.DrawLine(linePen, Mainmenu.PLeft, bqy, Mainmenu.PLeft, bqx)
-        g.DrawLine(linePen, Mainmenu.PLeft + 180, bqy, Mainmenu.PLeft + 180, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft, bqx, ma.mh.PLeft + 180, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft, bqy, ma.mh.PLeft, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 180, bqy, ma.mh.PLeft + 180, bqx)
         linePen.Width = 0.1
-        g.DrawLine(linePen, Mainmenu.PLeft + 25, bqy, Mainmenu.PLeft + 25, bqx)
-        g.DrawLine(linePen, Mainmenu.PLeft + 50, bqy, Mainmenu.PLeft + 50, bqx)
-        g.DrawLine(linePen, Mainmenu.PLeft + 80, bqy, Mainmenu.PLeft + 80, bqx)
-        g.DrawLine(linePen, Mainmenu.PLeft + 110, bqy, Mainmenu.PLeft + 110, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 25, bqy, ma.mh.PLeft + 25, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 50, bqy, ma.mh.PLeft + 50, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 80, bqy, ma.mh.PLeft + 80, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 110, bqy, ma.mh.PLeft + 110, bqx)
         bqx += 3
         ' The legend box takes its own top, so its side borders start here rather than at the
         ' table top.
         bqy = bqx
         linePen.Width = 0.3
-        g.DrawLine(linePen, Mainmenu.PLeft, bqx, Mainmenu.PLeft + 180, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft, bqx, ma.mh.PLeft + 180, bqx)
         linePen.Width = 0.1
         fontSize = 9
-        fnt = New Font(Mainmenu.InsatuFont, fontSize, FontStyle.Regular)
+        fnt = New Font(ma.mh.InsatuFont, fontSize, FontStyle.Regular)
         bqx += 3
         btv = ML.lqm
         txtSize = g.MeasureString(btv, fnt, 5000, sf)
         ' 47.5 and 137.5 are the centres of the legend's two halves, which are split by the
         ' divider at 95.
-        x = Mainmenu.PLeft + 47.5 - txtSize.Width / 2
+        x = ma.mh.PLeft + 47.5 - txtSize.Width / 2
         y = bqx - txtSize.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, x, y)
         btv = ML.lqn
         txtSize = g.MeasureString(btv, fnt, 5000, sf)
-        x = Mainmenu.PLeft + 137.5 - txtSize.Width / 2
+        x = ma.mh.PLeft + 137.5 - txtSize.Width / 2
         y = bqx - txtSize.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, x, y)
 
@@ -241,119 +241,119 @@ Partial Public Class insatu
         ' The divider at 15 starts from bqz, below the heading row, so the heading spans both of
         ' its left columns.
         bqz = bqx
-        g.DrawLine(linePen, Mainmenu.PLeft, bqx, Mainmenu.PLeft + 180, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft, bqx, ma.mh.PLeft + 180, bqx)
         bqx += 3
         btv = ML.lgl
         txtSize = g.MeasureString(btv, fnt, 5000, sf)
         ' 7.5 centres the rating label in the 15-wide first legend column.
-        x = Mainmenu.PLeft + 7.5 - txtSize.Width / 2
+        x = ma.mh.PLeft + 7.5 - txtSize.Width / 2
         y = bqx - txtSize.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, x, y)
         btv = ML.lqo
         txtSize = g.MeasureString(btv, fnt, 5000, sf)
-        x = Mainmenu.PLeft + 20
+        x = ma.mh.PLeft + 20
         y = bqx - txtSize.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, x, y)
         btv = ML.lqp
         txtSize = g.MeasureString(btv, fnt, 5000, sf)
-        x = Mainmenu.PLeft + 100
+        x = ma.mh.PLeft + 100
         y = bqx - txtSize.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, x, y)
 
         bqx += 3
         btv = ML.lqq
         txtSize = g.MeasureString(btv, fnt, 5000, sf)
-        x = Mainmenu.PLeft + 100
+        x = ma.mh.PLeft + 100
         y = bqx - txtSize.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, x, y)
 
         bqx += 3
-        g.DrawLine(linePen, Mainmenu.PLeft, bqx, Mainmenu.PLeft + 180, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft, bqx, ma.mh.PLeft + 180, bqx)
 
         bqx += 3
         btv = ML.lgo
         txtSize = g.MeasureString(btv, fnt, 5000, sf)
-        x = Mainmenu.PLeft + 7.5 - txtSize.Width / 2
+        x = ma.mh.PLeft + 7.5 - txtSize.Width / 2
         y = bqx - txtSize.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, x, y)
         btv = ML.lqr
         txtSize = g.MeasureString(btv, fnt, 5000, sf)
-        x = Mainmenu.PLeft + 20
+        x = ma.mh.PLeft + 20
         y = bqx - txtSize.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, x, y)
         btv = ML.lqp
         txtSize = g.MeasureString(btv, fnt, 5000, sf)
-        x = Mainmenu.PLeft + 100
+        x = ma.mh.PLeft + 100
         y = bqx - txtSize.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, x, y)
 
         bqx += 3
         btv = ML.lqs
         txtSize = g.MeasureString(btv, fnt, 5000, sf)
-        x = Mainmenu.PLeft + 100
+        x = ma.mh.PLeft + 100
         y = bqx - txtSize.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, x, y)
 
         bqx += 3
-        g.DrawLine(linePen, Mainmenu.PLeft, bqx, Mainmenu.PLeft + 180, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft, bqx, ma.mh.PLeft + 180, bqx)
 
         bqx += 3
         btv = ML.lgr
         txtSize = g.MeasureString(btv, fnt, 5000, sf)
-        x = Mainmenu.PLeft + 7.5 - txtSize.Width / 2
+        x = ma.mh.PLeft + 7.5 - txtSize.Width / 2
         y = bqx - txtSize.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, x, y)
         btv = ML.lqt
         txtSize = g.MeasureString(btv, fnt, 5000, sf)
-        x = Mainmenu.PLeft + 20
+        x = ma.mh.PLeft + 20
         y = bqx - txtSize.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, x, y)
         btv = ML.lqu
         txtSize = g.MeasureString(btv, fnt, 5000, sf)
-        x = Mainmenu.PLeft + 100
+        x = ma.mh.PLeft + 100
         y = bqx - txtSize.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, x, y)
 
         bqx += 3
         btv = ML.lqv
         txtSize = g.MeasureString(btv, fnt, 5000, sf)
-        x = Mainmenu.PLeft + 20
+        x = ma.mh.PLeft + 20
         y = bqx - txtSize.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, x, y)
         btv = ML.lqw
         txtSize = g.MeasureString(btv, fnt, 5000, sf)
-        x = Mainmenu.PLeft + 100
+        x = ma.mh.PLeft + 100
         y = bqx - txtSize.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, x, y)
 
         bqx += 3
         btv = ML.lqx
         txtSize = g.MeasureString(btv, fnt, 5000, sf)
-        x = Mainmenu.PLeft + 20
+        x = ma.mh.PLeft + 20
         y = bqx - txtSize.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, x, y)
         btv = ML.lqy
         txtSize = g.MeasureString(btv, fnt, 5000, sf)
-        x = Mainmenu.PLeft + 100
+        x = ma.mh.PLeft + 100
         y = bqx - txtSize.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, x, y)
 
         bqx += 3
         btv = ML.lqz
         txtSize = g.MeasureString(btv, fnt, 5000, sf)
-        x = Mainmenu.PLeft + 20
+        x = ma.mh.PLeft + 20
         y = bqx - txtSize.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, x, y)
         bqx += 3
 
         linePen.Width = 0.3
-        g.DrawLine(linePen, Mainmenu.PLeft, bqx, Mainmenu.PLeft + 180, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft, bqx, ma.mh.PLeft + 180, bqx)
 
-        g.DrawLine(linePen, Mainmenu.PLeft, bqy, Mainmenu.PLeft, bqx)
-        g.DrawLine(linePen, Mainmenu.PLeft + 180, bqy, Mainmenu.PLeft + 180, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft, bqy, ma.mh.PLeft, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 180, bqy, ma.mh.PLeft + 180, bqx)
         linePen.Width = 0.1
-        g.DrawLine(linePen, Mainmenu.PLeft + 15, bqz, Mainmenu.PLeft + 15, bqx)
-        g.DrawLine(linePen, Mainmenu.PLeft + 95, bqy, Mainmenu.PLeft + 95, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 15, bqz, ma.mh.PLeft + 15, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 95, bqy, ma.mh.PLeft + 95, bqx)
 
 
         Exit Sub
@@ -364,17 +364,17 @@ ERR_MSG1:
         btv = ML.nxn
         txtSize = g.MeasureString(btv, fnt, 5000, sf)
         x = 105 - txtSize.Width / 2
-        y = Mainmenu.PTop + 140 - txtSize.Height / 2
+        y = ma.mh.PTop + 140 - txtSize.Height / 2
         g.DrawString(btv, fnt, Brushes.Gray, x, y)
 
     End Sub
 
     Private Sub b()
-        If Mainmenu.stuvvxy = True Then
+        If ma.mh.stuvvxy = True Then
             Me.Close()
             ' Close runs before this flag is set, so closing handlers of this form still see its
             ' earlier value.
-            Mainmenu.AP終了Chk = True
+            ma.mh.AP終了Chk = True
             Application.Exit()
         End If
 

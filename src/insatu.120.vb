@@ -42,7 +42,7 @@ Partial Public Class insatu
         fontSize = 9
         ' This 9-point font is replaced below as soon as the plan has lines, so it only stands
         ' when the method exits at once.
-        fnt = New Font(My.Forms.maincad.InsatuFont, fontSize, FontStyle.Regular)
+        fnt = New Font(ma.mh.InsatuFont, fontSize, FontStyle.Regular)
         Dim KabeSA() As Point = {New Point(-3000, -3000), New Point(-1000, -3000), New Point(-2500, -500)}
 
         '指定位置に描画する文字列の位置を調整
@@ -67,11 +67,11 @@ Partial Public Class insatu
         kind = ""
         ' An empty plan exits here before any font or transform work, so the area and wall-length
         ' lines are not drawn either.
-        If My.Forms.maincad.LineCount = 0 Then Exit Sub
+        If ma.mh.LineCount = 0 Then Exit Sub
         ' The label size is in the units of g and shrinks as brh grows: brh 0 gives 800, brh 1
         ' gives 400 and brh 3 gives 200. brh must stay above -1 for the size to be positive.
         fontSize = 800 / (1 + brh)
-        If My.Forms.maincad.InsatuFont = ma.ml.Ό() Then
+        If ma.mh.InsatuFont = ma.ml.Ό() Then
             fnt = New Font(ma.ml.kty(), fontSize, FontStyle.Regular)
         Else
             fnt = New Font(ma.ml.nri(), fontSize, FontStyle.Regular)
@@ -84,26 +84,26 @@ Partial Public Class insatu
             ' match.
             If bpn = 4 Then
                 '壁・ブレース強制設定
-                If My.Forms.maincad.Kaidate = 0 Then kai = 1
-                If My.Forms.maincad.Kaidate = 1 Then kai = 2
-                If My.Forms.maincad.Kaidate = 2 Then kai = 3
+                If ma.mh.Kaidate = 0 Then kai = 1
+                If ma.mh.Kaidate = 1 Then kai = 2
+                If ma.mh.Kaidate = 2 Then kai = 3
             Else
                 ' e.g. bpn 3 shows floor 2 underneath.
                 kai = bpn - 1
             End If
 
-            For i = 1 To My.Forms.maincad.LineCount
+            For i = 1 To ma.mh.LineCount
                 ' Column 8 holds the floor of each line. Code 2 goes with the Kaku4 groups, 5 with
                 ' Kaku3 and 500 with TakakuYuka, as the label passes below show.
-                If My.Forms.maincad.CadData(i, 8) = kai Then
-                    If My.Forms.maincad.CadData(i, 0) = 2 Or _
-                    My.Forms.maincad.CadData(i, 0) = 5 Or _
-                    My.Forms.maincad.CadData(i, 0) = 500 Then
+                If ma.mh.CadData(i, 8) = kai Then
+                    If ma.mh.CadData(i, 0) = 2 Or _
+                    ma.mh.CadData(i, 0) = 5 Or _
+                    ma.mh.CadData(i, 0) = 500 Then
                         kind = ""
                         ' kind stays empty when column 5 starts with a nonzero number, so "3"
                         ' gives "", while a text gives the text itself. A numeric entry therefore
                         ' never equals ma.ml.ҹ().
-                        If Val(My.Forms.maincad.CadData(i, 5)) = 0 Then kind = My.Forms.maincad.CadData(i, 5)
+                        If Val(ma.mh.CadData(i, 5)) = 0 Then kind = ma.mh.CadData(i, 5)
                         ' On the backdrop floor, lines whose kind equals ma.ml.ҹ() are drawn
                         ' purple at width 30 and every other line black at width 20.
                         If kind <> ma.ml.ҹ() Then
@@ -113,7 +113,7 @@ Partial Public Class insatu
                             For p = 1 To 4
                                 ' Val reads the leading number of the cell (text gives 0), and Int
                                 ' rounds down: 1234.9 gives 1234 and -0.5 gives -1.
-                                xy(p) = Int(Val(My.Forms.maincad.CadData(i, p)))
+                                xy(p) = Int(Val(ma.mh.CadData(i, p)))
                             Next
                             g.DrawLine(linePen, xy(1), xy(2), xy(3), xy(4))
                         Else
@@ -121,7 +121,7 @@ Partial Public Class insatu
                             linePen.Width = 30
                             linePen.DashStyle = Drawing2D.DashStyle.Solid
                             For p = 1 To 4
-                                xy(p) = Int(Val(My.Forms.maincad.CadData(i, p)))
+                                xy(p) = Int(Val(ma.mh.CadData(i, p)))
                             Next
                             g.DrawLine(linePen, xy(1), xy(2), xy(3), xy(4))
                         End If
@@ -132,19 +132,19 @@ Partial Public Class insatu
             ' Backdrop labels are purple. This brush stays in use until the code-10 labels swap it
             ' per label.
             txtBrush = New System.Drawing.SolidBrush(ColorTranslator.FromOle(RGB(153, 0, 204)))
-            If My.Forms.maincad.Kaku4Count > 0 Then
+            If ma.mh.Kaku4Count > 0 Then
                 ' Each four-sided group k is made of the lines whose column 9 equals k. This pass
                 ' takes the groups with column 11 at 0 and centres the label on their bounding
                 ' box; the next pass takes the groups with column 11 nonzero.
-                For k = 1 To My.Forms.maincad.Kaku4Count
+                For k = 1 To ma.mh.Kaku4Count
                     cnt = 0
-                    For i = 1 To My.Forms.maincad.LineCount
-                        If My.Forms.maincad.CadData(i, 9) = k And _
-                        My.Forms.maincad.CadData(i, 8) = kai And _
-                        My.Forms.maincad.CadData(i, 0) = 2 And _
-                        My.Forms.maincad.CadData(i, 11) = 0 Then
+                    For i = 1 To ma.mh.LineCount
+                        If ma.mh.CadData(i, 9) = k And _
+                        ma.mh.CadData(i, 8) = kai And _
+                        ma.mh.CadData(i, 0) = 2 And _
+                        ma.mh.CadData(i, 11) = 0 Then
                             kind = ""
-                            If Val(My.Forms.maincad.CadData(i, 5)) = 0 Then kind = My.Forms.maincad.CadData(i, 5)
+                            If Val(ma.mh.CadData(i, 5)) = 0 Then kind = ma.mh.CadData(i, 5)
                             If kind = ma.ml.ҹ() Then
                                 cnt = cnt + 1
                                 ' The first line sets the box and lines two to four widen it. e.g.
@@ -154,51 +154,51 @@ Partial Public Class insatu
                                 ' wxx2, wyy1 and wyy2, which are overwritten here and keep the
                                 ' last group's box afterwards.
                                 If cnt = 1 Then
-                                    If Val(My.Forms.maincad.CadData(i, 1)) <= Val(My.Forms.maincad.CadData(i, 3)) Then
-                                        My.Forms.maincad.wxx1 = Val(My.Forms.maincad.CadData(i, 1))
-                                        My.Forms.maincad.wxx2 = Val(My.Forms.maincad.CadData(i, 3))
+                                    If Val(ma.mh.CadData(i, 1)) <= Val(ma.mh.CadData(i, 3)) Then
+                                        ma.mh.wxx1 = Val(ma.mh.CadData(i, 1))
+                                        ma.mh.wxx2 = Val(ma.mh.CadData(i, 3))
                                     Else
-                                        My.Forms.maincad.wxx2 = Val(My.Forms.maincad.CadData(i, 1))
-                                        My.Forms.maincad.wxx1 = Val(My.Forms.maincad.CadData(i, 3))
+                                        ma.mh.wxx2 = Val(ma.mh.CadData(i, 1))
+                                        ma.mh.wxx1 = Val(ma.mh.CadData(i, 3))
                                     End If
-                                    If Val(My.Forms.maincad.CadData(i, 2)) <= Val(My.Forms.maincad.CadData(i, 4)) Then
-                                        My.Forms.maincad.wyy1 = Val(My.Forms.maincad.CadData(i, 2))
-                                        My.Forms.maincad.wyy2 = Val(My.Forms.maincad.CadData(i, 4))
+                                    If Val(ma.mh.CadData(i, 2)) <= Val(ma.mh.CadData(i, 4)) Then
+                                        ma.mh.wyy1 = Val(ma.mh.CadData(i, 2))
+                                        ma.mh.wyy2 = Val(ma.mh.CadData(i, 4))
                                     Else
-                                        My.Forms.maincad.wyy2 = Val(My.Forms.maincad.CadData(i, 2))
-                                        My.Forms.maincad.wyy1 = Val(My.Forms.maincad.CadData(i, 4))
+                                        ma.mh.wyy2 = Val(ma.mh.CadData(i, 2))
+                                        ma.mh.wyy1 = Val(ma.mh.CadData(i, 4))
                                     End If
                                 ElseIf cnt = 2 Or cnt = 3 Or cnt = 4 Then
-                                    If Val(My.Forms.maincad.CadData(i, 1)) <= Val(My.Forms.maincad.CadData(i, 3)) Then
-                                        If My.Forms.maincad.wxx1 > Val(My.Forms.maincad.CadData(i, 1)) Then
-                                            My.Forms.maincad.wxx1 = Val(My.Forms.maincad.CadData(i, 1))
+                                    If Val(ma.mh.CadData(i, 1)) <= Val(ma.mh.CadData(i, 3)) Then
+                                        If ma.mh.wxx1 > Val(ma.mh.CadData(i, 1)) Then
+                                            ma.mh.wxx1 = Val(ma.mh.CadData(i, 1))
                                         End If
-                                        If My.Forms.maincad.wxx2 < Val(My.Forms.maincad.CadData(i, 3)) Then
-                                            My.Forms.maincad.wxx2 = Val(My.Forms.maincad.CadData(i, 3))
+                                        If ma.mh.wxx2 < Val(ma.mh.CadData(i, 3)) Then
+                                            ma.mh.wxx2 = Val(ma.mh.CadData(i, 3))
                                         End If
                                     Else
-                                        If My.Forms.maincad.wxx1 > Val(My.Forms.maincad.CadData(i, 3)) Then
-                                            My.Forms.maincad.wxx1 = Val(My.Forms.maincad.CadData(i, 3))
+                                        If ma.mh.wxx1 > Val(ma.mh.CadData(i, 3)) Then
+                                            ma.mh.wxx1 = Val(ma.mh.CadData(i, 3))
                                         End If
-                                        If My.Forms.maincad.wxx2 < Val(My.Forms.maincad.CadData(i, 1)) Then
-                                            My.Forms.maincad.wxx2 = Val(My.Forms.maincad.CadData(i, 1))
+                                        If ma.mh.wxx2 < Val(ma.mh.CadData(i, 1)) Then
+                                            ma.mh.wxx2 = Val(ma.mh.CadData(i, 1))
                                         End If
                                     End If
 
 
-                                    If Val(My.Forms.maincad.CadData(i, 2)) <= Val(My.Forms.maincad.CadData(i, 4)) Then
-                                        If My.Forms.maincad.wyy1 > Val(My.Forms.maincad.CadData(i, 2)) Then
-                                            My.Forms.maincad.wyy1 = Val(My.Forms.maincad.CadData(i, 2))
+                                    If Val(ma.mh.CadData(i, 2)) <= Val(ma.mh.CadData(i, 4)) Then
+                                        If ma.mh.wyy1 > Val(ma.mh.CadData(i, 2)) Then
+                                            ma.mh.wyy1 = Val(ma.mh.CadData(i, 2))
                                         End If
-                                        If My.Forms.maincad.wyy2 < Val(My.Forms.maincad.CadData(i, 4)) Then
-                                            My.Forms.maincad.wyy2 = Val(My.Forms.maincad.CadData(i, 4))
+                                        If ma.mh.wyy2 < Val(ma.mh.CadData(i, 4)) Then
+                                            ma.mh.wyy2 = Val(ma.mh.CadData(i, 4))
                                         End If
                                     Else
-                                        If My.Forms.maincad.wyy1 > Val(My.Forms.maincad.CadData(i, 4)) Then
-                                            My.Forms.maincad.wyy1 = Val(My.Forms.maincad.CadData(i, 4))
+                                        If ma.mh.wyy1 > Val(ma.mh.CadData(i, 4)) Then
+                                            ma.mh.wyy1 = Val(ma.mh.CadData(i, 4))
                                         End If
-                                        If My.Forms.maincad.wyy2 < Val(My.Forms.maincad.CadData(i, 2)) Then
-                                            My.Forms.maincad.wyy2 = Val(My.Forms.maincad.CadData(i, 2))
+                                        If ma.mh.wyy2 < Val(ma.mh.CadData(i, 2)) Then
+                                            ma.mh.wyy2 = Val(ma.mh.CadData(i, 2))
                                         End If
                                     End If
                                 End If
@@ -214,8 +214,8 @@ Partial Public Class insatu
                                         ' before the first flip; an exit between them would leave
                                         ' g flipped for all later drawing.
                                         g.ScaleTransform(1.0F, -1.0F)
-                                        xy(1) = Int((Val(My.Forms.maincad.wxx1) + Val(My.Forms.maincad.wxx2)) / 2)
-                                        xy(2) = Int((Val(My.Forms.maincad.wyy1) + Val(My.Forms.maincad.wyy2)) / 2)
+                                        xy(1) = Int((Val(ma.mh.wxx1) + Val(ma.mh.wxx2)) / 2)
+                                        xy(2) = Int((Val(ma.mh.wyy1) + Val(ma.mh.wyy2)) / 2)
                                         '指定位置に描画する文字列の位置を調整
                                         strSize = g.MeasureString(labelText, fnt, 3000, sf)
                                         ' Centres the text box on the point. e.g. centre
@@ -245,30 +245,30 @@ Partial Public Class insatu
                 ' Groups with column 11 nonzero centre the label between the start points of their
                 ' first and third lines. e.g. (0,0) and (4000,3000) give (2000,1500). The fourth
                 ' point is stored but takes no part in the centre.
-                For k = 1 To My.Forms.maincad.Kaku4Count
+                For k = 1 To ma.mh.Kaku4Count
                     cnt = 0
-                    For i = 1 To My.Forms.maincad.LineCount
-                        If My.Forms.maincad.CadData(i, 9) = k And _
-                        My.Forms.maincad.CadData(i, 8) = kai And _
-                        My.Forms.maincad.CadData(i, 0) = 2 And _
-                        My.Forms.maincad.CadData(i, 11) <> 0 Then
+                    For i = 1 To ma.mh.LineCount
+                        If ma.mh.CadData(i, 9) = k And _
+                        ma.mh.CadData(i, 8) = kai And _
+                        ma.mh.CadData(i, 0) = 2 And _
+                        ma.mh.CadData(i, 11) <> 0 Then
                             kind = ""
-                            If Val(My.Forms.maincad.CadData(i, 5)) = 0 Then kind = My.Forms.maincad.CadData(i, 5)
+                            If Val(ma.mh.CadData(i, 5)) = 0 Then kind = ma.mh.CadData(i, 5)
                             If kind = ma.ml.ҹ() Then
                                 cnt = cnt + 1
                                 If cnt = 1 Then
                                     ' bqa is shared state and is overwritten for every group.
-                                    bqa(0, 0) = My.Forms.maincad.CadData(i, 1)
-                                    bqa(0, 1) = My.Forms.maincad.CadData(i, 2)
+                                    bqa(0, 0) = ma.mh.CadData(i, 1)
+                                    bqa(0, 1) = ma.mh.CadData(i, 2)
                                 ElseIf cnt = 2 Then
-                                    bqa(1, 0) = My.Forms.maincad.CadData(i, 1)
-                                    bqa(1, 1) = My.Forms.maincad.CadData(i, 2)
+                                    bqa(1, 0) = ma.mh.CadData(i, 1)
+                                    bqa(1, 1) = ma.mh.CadData(i, 2)
                                 ElseIf cnt = 3 Then
-                                    bqa(2, 0) = My.Forms.maincad.CadData(i, 1)
-                                    bqa(2, 1) = My.Forms.maincad.CadData(i, 2)
+                                    bqa(2, 0) = ma.mh.CadData(i, 1)
+                                    bqa(2, 1) = ma.mh.CadData(i, 2)
                                 ElseIf cnt = 4 Then
-                                    bqa(3, 0) = My.Forms.maincad.CadData(i, 1)
-                                    bqa(3, 1) = My.Forms.maincad.CadData(i, 2)
+                                    bqa(3, 0) = ma.mh.CadData(i, 1)
+                                    bqa(3, 1) = ma.mh.CadData(i, 2)
                                 End If
                                 If cnt = 4 Then
                                     labelText = ma.ml.ҹ()
@@ -297,28 +297,28 @@ Partial Public Class insatu
             ' Three-sided groups centre the label on the mean of the start points of their first
             ' three lines. e.g. (0,0), (3000,0) and (0,3000) give (1000,1000). Slot 3 repeats the
             ' first point.
-            If My.Forms.maincad.Kaku3Count > 0 Then
-                For k = 1 To My.Forms.maincad.Kaku3Count
+            If ma.mh.Kaku3Count > 0 Then
+                For k = 1 To ma.mh.Kaku3Count
                     cnt = 0
-                    For i = 1 To My.Forms.maincad.LineCount
-                        If My.Forms.maincad.CadData(i, 9) = k And _
-                        My.Forms.maincad.CadData(i, 8) = kai And _
-                         My.Forms.maincad.CadData(i, 0) = 5 Then
+                    For i = 1 To ma.mh.LineCount
+                        If ma.mh.CadData(i, 9) = k And _
+                        ma.mh.CadData(i, 8) = kai And _
+                         ma.mh.CadData(i, 0) = 5 Then
                             kind = ""
-                            If Val(My.Forms.maincad.CadData(i, 5)) = 0 Then kind = My.Forms.maincad.CadData(i, 5)
+                            If Val(ma.mh.CadData(i, 5)) = 0 Then kind = ma.mh.CadData(i, 5)
                             If kind = ma.ml.ҹ() Then
                                 cnt = cnt + 1
                                 If cnt = 1 Then
-                                    bsl(0) = My.Forms.maincad.CadData(i, 1)
-                                    bsm(0) = My.Forms.maincad.CadData(i, 2)
-                                    bsl(3) = My.Forms.maincad.CadData(i, 1)
-                                    bsm(3) = My.Forms.maincad.CadData(i, 2)
+                                    bsl(0) = ma.mh.CadData(i, 1)
+                                    bsm(0) = ma.mh.CadData(i, 2)
+                                    bsl(3) = ma.mh.CadData(i, 1)
+                                    bsm(3) = ma.mh.CadData(i, 2)
                                 ElseIf cnt = 2 Then
-                                    bsl(1) = My.Forms.maincad.CadData(i, 1)
-                                    bsm(1) = My.Forms.maincad.CadData(i, 2)
+                                    bsl(1) = ma.mh.CadData(i, 1)
+                                    bsm(1) = ma.mh.CadData(i, 2)
                                 ElseIf cnt = 3 Then
-                                    bsl(2) = My.Forms.maincad.CadData(i, 1)
-                                    bsm(2) = My.Forms.maincad.CadData(i, 2)
+                                    bsl(2) = ma.mh.CadData(i, 1)
+                                    bsm(2) = ma.mh.CadData(i, 2)
                                 End If
                                 If cnt = 3 Then
                                     labelText = ma.ml.ҹ()
@@ -346,19 +346,19 @@ Partial Public Class insatu
 
             ' For code-500 groups only the first matching line is used. Its columns 12 and 13 give
             ' the label centre directly, with no averaging.
-            If My.Forms.maincad.TakakuYukaCount > 0 Then
-                For k = 1 To My.Forms.maincad.TakakuYukaCount
-                    For i = 1 To My.Forms.maincad.LineCount
-                        If My.Forms.maincad.CadData(i, 9) = k And _
-                          My.Forms.maincad.CadData(i, 8) = kai And _
-                         My.Forms.maincad.CadData(i, 0) = 500 Then
+            If ma.mh.TakakuYukaCount > 0 Then
+                For k = 1 To ma.mh.TakakuYukaCount
+                    For i = 1 To ma.mh.LineCount
+                        If ma.mh.CadData(i, 9) = k And _
+                          ma.mh.CadData(i, 8) = kai And _
+                         ma.mh.CadData(i, 0) = 500 Then
                             kind = ""
-                            If Val(My.Forms.maincad.CadData(i, 5)) = 0 Then kind = My.Forms.maincad.CadData(i, 5)
+                            If Val(ma.mh.CadData(i, 5)) = 0 Then kind = ma.mh.CadData(i, 5)
                             If kind = ma.ml.ҹ() Then
                                 ' Columns 12 and 13 are converted straight to Single, not through
                                 ' Val, so they must hold numbers.
-                                posX = My.Forms.maincad.CadData(i, 12)
-                                posY = My.Forms.maincad.CadData(i, 13)
+                                posX = ma.mh.CadData(i, 12)
+                                posY = ma.mh.CadData(i, 13)
                                 labelText = ma.ml.ҹ()
                                 If My.Forms.maincad.部屋名表示ToolStripMenuItem.Checked = True Then
                                     g.ScaleTransform(1.0F, -1.0F)
@@ -381,11 +381,11 @@ Partial Public Class insatu
             ' Code-10 lines are drawn after the backdrop labels, so they can cover them. Column 15
             ' = 1 gives green at width 40, and these lines are skipped entirely while
             ' TaiyoPmenseki is 0. All other code-10 lines are red at width 40.
-            For i = 1 To My.Forms.maincad.LineCount
-                If My.Forms.maincad.CadData(i, 8) = kai AndAlso _
-                My.Forms.maincad.CadData(i, 0) = 10 Then
-                    If My.Forms.maincad.CadData(i, 15) = 1 Then
-                        If My.Forms.maincad.TaiyoPmenseki = 0 Then Continue For
+            For i = 1 To ma.mh.LineCount
+                If ma.mh.CadData(i, 8) = kai AndAlso _
+                ma.mh.CadData(i, 0) = 10 Then
+                    If ma.mh.CadData(i, 15) = 1 Then
+                        If ma.mh.TaiyoPmenseki = 0 Then Continue For
                         linePen = New Pen(ColorTranslator.FromOle(RGB(4, 124, 32)))
                         linePen.DashStyle = Drawing2D.DashStyle.Solid
                         linePen.Width = 40
@@ -395,7 +395,7 @@ Partial Public Class insatu
                         linePen.Width = 40
                     End If
                     For p = 1 To 4
-                        xy(p) = Int(Val(My.Forms.maincad.CadData(i, p)))
+                        xy(p) = Int(Val(ma.mh.CadData(i, p)))
                     Next
                     g.DrawLine(linePen, xy(1), xy(2), xy(3), xy(4))
                 End If
@@ -403,69 +403,69 @@ Partial Public Class insatu
 
             ' Code-10 labels use the same four-line box and corner rules as code 2, but without
             ' the kind filter. The fourth line's column 15 picks the text and colour.
-            If My.Forms.maincad.Kaku4Count > 0 Then
-                For k = 1 To My.Forms.maincad.Kaku4Count
+            If ma.mh.Kaku4Count > 0 Then
+                For k = 1 To ma.mh.Kaku4Count
                     cnt = 0
-                    For i = 1 To My.Forms.maincad.LineCount
-                        If My.Forms.maincad.CadData(i, 9) = k And _
-                        My.Forms.maincad.CadData(i, 8) = kai And _
-                        My.Forms.maincad.CadData(i, 0) = 10 And _
-                        My.Forms.maincad.CadData(i, 11) = 0 Then
+                    For i = 1 To ma.mh.LineCount
+                        If ma.mh.CadData(i, 9) = k And _
+                        ma.mh.CadData(i, 8) = kai And _
+                        ma.mh.CadData(i, 0) = 10 And _
+                        ma.mh.CadData(i, 11) = 0 Then
                             cnt = cnt + 1
                             If cnt = 1 Then
-                                If Val(My.Forms.maincad.CadData(i, 1)) <= Val(My.Forms.maincad.CadData(i, 3)) Then
-                                    My.Forms.maincad.wxx1 = Val(My.Forms.maincad.CadData(i, 1))
-                                    My.Forms.maincad.wxx2 = Val(My.Forms.maincad.CadData(i, 3))
+                                If Val(ma.mh.CadData(i, 1)) <= Val(ma.mh.CadData(i, 3)) Then
+                                    ma.mh.wxx1 = Val(ma.mh.CadData(i, 1))
+                                    ma.mh.wxx2 = Val(ma.mh.CadData(i, 3))
                                 Else
-                                    My.Forms.maincad.wxx2 = Val(My.Forms.maincad.CadData(i, 1))
-                                    My.Forms.maincad.wxx1 = Val(My.Forms.maincad.CadData(i, 3))
+                                    ma.mh.wxx2 = Val(ma.mh.CadData(i, 1))
+                                    ma.mh.wxx1 = Val(ma.mh.CadData(i, 3))
                                 End If
-                                If Val(My.Forms.maincad.CadData(i, 2)) <= Val(My.Forms.maincad.CadData(i, 4)) Then
-                                    My.Forms.maincad.wyy1 = Val(My.Forms.maincad.CadData(i, 2))
-                                    My.Forms.maincad.wyy2 = Val(My.Forms.maincad.CadData(i, 4))
+                                If Val(ma.mh.CadData(i, 2)) <= Val(ma.mh.CadData(i, 4)) Then
+                                    ma.mh.wyy1 = Val(ma.mh.CadData(i, 2))
+                                    ma.mh.wyy2 = Val(ma.mh.CadData(i, 4))
                                 Else
-                                    My.Forms.maincad.wyy2 = Val(My.Forms.maincad.CadData(i, 2))
-                                    My.Forms.maincad.wyy1 = Val(My.Forms.maincad.CadData(i, 4))
+                                    ma.mh.wyy2 = Val(ma.mh.CadData(i, 2))
+                                    ma.mh.wyy1 = Val(ma.mh.CadData(i, 4))
                                 End If
                             ElseIf cnt = 2 Or cnt = 3 Or cnt = 4 Then
-                                If Val(My.Forms.maincad.CadData(i, 1)) <= Val(My.Forms.maincad.CadData(i, 3)) Then
-                                    If My.Forms.maincad.wxx1 > Val(My.Forms.maincad.CadData(i, 1)) Then
-                                        My.Forms.maincad.wxx1 = Val(My.Forms.maincad.CadData(i, 1))
+                                If Val(ma.mh.CadData(i, 1)) <= Val(ma.mh.CadData(i, 3)) Then
+                                    If ma.mh.wxx1 > Val(ma.mh.CadData(i, 1)) Then
+                                        ma.mh.wxx1 = Val(ma.mh.CadData(i, 1))
                                     End If
-                                    If My.Forms.maincad.wxx2 < Val(My.Forms.maincad.CadData(i, 3)) Then
-                                        My.Forms.maincad.wxx2 = Val(My.Forms.maincad.CadData(i, 3))
+                                    If ma.mh.wxx2 < Val(ma.mh.CadData(i, 3)) Then
+                                        ma.mh.wxx2 = Val(ma.mh.CadData(i, 3))
                                     End If
                                 Else
-                                    If My.Forms.maincad.wxx1 > Val(My.Forms.maincad.CadData(i, 3)) Then
-                                        My.Forms.maincad.wxx1 = Val(My.Forms.maincad.CadData(i, 3))
+                                    If ma.mh.wxx1 > Val(ma.mh.CadData(i, 3)) Then
+                                        ma.mh.wxx1 = Val(ma.mh.CadData(i, 3))
                                     End If
-                                    If My.Forms.maincad.wxx2 < Val(My.Forms.maincad.CadData(i, 1)) Then
-                                        My.Forms.maincad.wxx2 = Val(My.Forms.maincad.CadData(i, 1))
+                                    If ma.mh.wxx2 < Val(ma.mh.CadData(i, 1)) Then
+                                        ma.mh.wxx2 = Val(ma.mh.CadData(i, 1))
                                     End If
                                 End If
 
 
-                                If Val(My.Forms.maincad.CadData(i, 2)) <= Val(My.Forms.maincad.CadData(i, 4)) Then
-                                    If My.Forms.maincad.wyy1 > Val(My.Forms.maincad.CadData(i, 2)) Then
-                                        My.Forms.maincad.wyy1 = Val(My.Forms.maincad.CadData(i, 2))
+                                If Val(ma.mh.CadData(i, 2)) <= Val(ma.mh.CadData(i, 4)) Then
+                                    If ma.mh.wyy1 > Val(ma.mh.CadData(i, 2)) Then
+                                        ma.mh.wyy1 = Val(ma.mh.CadData(i, 2))
                                     End If
-                                    If My.Forms.maincad.wyy2 < Val(My.Forms.maincad.CadData(i, 4)) Then
-                                        My.Forms.maincad.wyy2 = Val(My.Forms.maincad.CadData(i, 4))
+                                    If ma.mh.wyy2 < Val(ma.mh.CadData(i, 4)) Then
+                                        ma.mh.wyy2 = Val(ma.mh.CadData(i, 4))
                                     End If
                                 Else
-                                    If My.Forms.maincad.wyy1 > Val(My.Forms.maincad.CadData(i, 4)) Then
-                                        My.Forms.maincad.wyy1 = Val(My.Forms.maincad.CadData(i, 4))
+                                    If ma.mh.wyy1 > Val(ma.mh.CadData(i, 4)) Then
+                                        ma.mh.wyy1 = Val(ma.mh.CadData(i, 4))
                                     End If
-                                    If My.Forms.maincad.wyy2 < Val(My.Forms.maincad.CadData(i, 2)) Then
-                                        My.Forms.maincad.wyy2 = Val(My.Forms.maincad.CadData(i, 2))
+                                    If ma.mh.wyy2 < Val(ma.mh.CadData(i, 2)) Then
+                                        ma.mh.wyy2 = Val(ma.mh.CadData(i, 2))
                                     End If
                                 End If
                             End If
                             If cnt = 4 Then
-                                If My.Forms.maincad.CadData(i, 15) = 1 Then
+                                If ma.mh.CadData(i, 15) = 1 Then
                                     ' With TaiyoPmenseki at 0, the column-15 = 1 groups get no
                                     ' label, matching their lines skipped above.
-                                    If My.Forms.maincad.TaiyoPmenseki = 0 Then Exit For
+                                    If ma.mh.TaiyoPmenseki = 0 Then Exit For
                                     ' The brush changes with every code-10 label and is set back
                                     ' to teal before the current floor is drawn.
                                     txtBrush = New System.Drawing.SolidBrush(ColorTranslator.FromOle(RGB(4, 124, 32))) '文字など描写色設定
@@ -476,8 +476,8 @@ Partial Public Class insatu
                                 End If
                                 If My.Forms.maincad.部屋名表示ToolStripMenuItem.Checked = True Then
                                     g.ScaleTransform(1.0F, -1.0F)
-                                    xy(1) = Int((Val(My.Forms.maincad.wxx1) + Val(My.Forms.maincad.wxx2)) / 2)
-                                    xy(2) = Int((Val(My.Forms.maincad.wyy1) + Val(My.Forms.maincad.wyy2)) / 2)
+                                    xy(1) = Int((Val(ma.mh.wxx1) + Val(ma.mh.wxx2)) / 2)
+                                    xy(2) = Int((Val(ma.mh.wyy1) + Val(ma.mh.wyy2)) / 2)
                                     '指定位置に描画する文字列の位置を調整
                                     strSize = g.MeasureString(labelText, fnt, 3000, sf)
                                     strX = CSng((xy(1) - Math.Round(strSize.Width / 2, 0)))
@@ -492,30 +492,30 @@ Partial Public Class insatu
                     Next
                 Next
 
-                For k = 1 To My.Forms.maincad.Kaku4Count
+                For k = 1 To ma.mh.Kaku4Count
                     cnt = 0
-                    For i = 1 To My.Forms.maincad.LineCount
-                        If My.Forms.maincad.CadData(i, 9) = k And _
-                        My.Forms.maincad.CadData(i, 8) = kai And _
-                        My.Forms.maincad.CadData(i, 0) = 10 And _
-                        My.Forms.maincad.CadData(i, 11) <> 0 Then
+                    For i = 1 To ma.mh.LineCount
+                        If ma.mh.CadData(i, 9) = k And _
+                        ma.mh.CadData(i, 8) = kai And _
+                        ma.mh.CadData(i, 0) = 10 And _
+                        ma.mh.CadData(i, 11) <> 0 Then
                             cnt = cnt + 1
                             If cnt = 1 Then
-                                bqa(0, 0) = My.Forms.maincad.CadData(i, 1)
-                                bqa(0, 1) = My.Forms.maincad.CadData(i, 2)
+                                bqa(0, 0) = ma.mh.CadData(i, 1)
+                                bqa(0, 1) = ma.mh.CadData(i, 2)
                             ElseIf cnt = 2 Then
-                                bqa(1, 0) = My.Forms.maincad.CadData(i, 1)
-                                bqa(1, 1) = My.Forms.maincad.CadData(i, 2)
+                                bqa(1, 0) = ma.mh.CadData(i, 1)
+                                bqa(1, 1) = ma.mh.CadData(i, 2)
                             ElseIf cnt = 3 Then
-                                bqa(2, 0) = My.Forms.maincad.CadData(i, 1)
-                                bqa(2, 1) = My.Forms.maincad.CadData(i, 2)
+                                bqa(2, 0) = ma.mh.CadData(i, 1)
+                                bqa(2, 1) = ma.mh.CadData(i, 2)
                             ElseIf cnt = 4 Then
-                                bqa(3, 0) = My.Forms.maincad.CadData(i, 1)
-                                bqa(3, 1) = My.Forms.maincad.CadData(i, 2)
+                                bqa(3, 0) = ma.mh.CadData(i, 1)
+                                bqa(3, 1) = ma.mh.CadData(i, 2)
                             End If
                             If cnt = 4 Then
-                                If My.Forms.maincad.CadData(i, 15) = 1 Then
-                                    If My.Forms.maincad.TaiyoPmenseki = 0 Then Exit For
+                                If ma.mh.CadData(i, 15) = 1 Then
+                                    If ma.mh.TaiyoPmenseki = 0 Then Exit For
                                     txtBrush = New System.Drawing.SolidBrush(ColorTranslator.FromOle(RGB(4, 124, 32))) '文字など描写色設定
                                     labelText = ma.ml.mrc()
                                 Else
@@ -542,25 +542,25 @@ Partial Public Class insatu
             End If
             ' When Kaisu is 4, only the backdrop is drawn and the current floor, area and
             ' wall-length lines are all skipped.
-            If My.Forms.maincad.Kaisu = 4 Then Exit Sub
+            If ma.mh.Kaisu = 4 Then Exit Sub
         End If
 
         ' Current floor: lines whose kind equals ma.ml.ҹ() are not drawn here at all. Every other
         ' line is teal at width 50, wider than the backdrop's 20 and 30 so it stays visible over
         ' it.
-        For i = 1 To My.Forms.maincad.LineCount
-            If My.Forms.maincad.CadData(i, 8) = bpn Then
-                If My.Forms.maincad.CadData(i, 0) = 2 Or _
-                My.Forms.maincad.CadData(i, 0) = 5 Or _
-                My.Forms.maincad.CadData(i, 0) = 500 Then
+        For i = 1 To ma.mh.LineCount
+            If ma.mh.CadData(i, 8) = bpn Then
+                If ma.mh.CadData(i, 0) = 2 Or _
+                ma.mh.CadData(i, 0) = 5 Or _
+                ma.mh.CadData(i, 0) = 500 Then
                     kind = ""
-                    If Val(My.Forms.maincad.CadData(i, 5)) = 0 Then kind = My.Forms.maincad.CadData(i, 5)
+                    If Val(ma.mh.CadData(i, 5)) = 0 Then kind = ma.mh.CadData(i, 5)
                     If kind <> ma.ml.ҹ() Then '壁種類
                         linePen = New Pen(ColorTranslator.FromOle(RGB(0, 128, 128)))
                         linePen.Width = 50
                         linePen.DashStyle = Drawing2D.DashStyle.Solid
                         For p = 1 To 4
-                            xy(p) = Int(Val(My.Forms.maincad.CadData(i, p)))
+                            xy(p) = Int(Val(ma.mh.CadData(i, p)))
                         Next
                         g.DrawLine(linePen, xy(1), xy(2), xy(3), xy(4))
                     End If
@@ -569,83 +569,83 @@ Partial Public Class insatu
         Next
         ' Every label on the current floor is teal.
         txtBrush = New System.Drawing.SolidBrush(ColorTranslator.FromOle(RGB(0, 128, 128)))
-        If My.Forms.maincad.Kaku4Count > 0 Then
-            For k = 1 To My.Forms.maincad.Kaku4Count
+        If ma.mh.Kaku4Count > 0 Then
+            For k = 1 To ma.mh.Kaku4Count
                 cnt = 0
-                For i = 1 To My.Forms.maincad.LineCount
-                    If My.Forms.maincad.CadData(i, 9) = k And _
-                    My.Forms.maincad.CadData(i, 8) = bpn And _
-                    My.Forms.maincad.CadData(i, 0) = 2 And _
-                    My.Forms.maincad.CadData(i, 11) = 0 Then
+                For i = 1 To ma.mh.LineCount
+                    If ma.mh.CadData(i, 9) = k And _
+                    ma.mh.CadData(i, 8) = bpn And _
+                    ma.mh.CadData(i, 0) = 2 And _
+                    ma.mh.CadData(i, 11) = 0 Then
                         kind = ""
-                        If Val(My.Forms.maincad.CadData(i, 5)) = 0 Then kind = My.Forms.maincad.CadData(i, 5)
+                        If Val(ma.mh.CadData(i, 5)) = 0 Then kind = ma.mh.CadData(i, 5)
                         ' On the current floor the kind filter is reversed. A matching ma.ml.ҹ()
                         ' line ends the scan for the group, and only other kinds are counted.
                         If kind <> ma.ml.ҹ() Then '壁種類
                             cnt = cnt + 1
                             If cnt = 1 Then
-                                If Val(My.Forms.maincad.CadData(i, 1)) <= Val(My.Forms.maincad.CadData(i, 3)) Then
-                                    My.Forms.maincad.wxx1 = Val(My.Forms.maincad.CadData(i, 1))
-                                    My.Forms.maincad.wxx2 = Val(My.Forms.maincad.CadData(i, 3))
+                                If Val(ma.mh.CadData(i, 1)) <= Val(ma.mh.CadData(i, 3)) Then
+                                    ma.mh.wxx1 = Val(ma.mh.CadData(i, 1))
+                                    ma.mh.wxx2 = Val(ma.mh.CadData(i, 3))
                                 Else
-                                    My.Forms.maincad.wxx2 = Val(My.Forms.maincad.CadData(i, 1))
-                                    My.Forms.maincad.wxx1 = Val(My.Forms.maincad.CadData(i, 3))
+                                    ma.mh.wxx2 = Val(ma.mh.CadData(i, 1))
+                                    ma.mh.wxx1 = Val(ma.mh.CadData(i, 3))
                                 End If
-                                If Val(My.Forms.maincad.CadData(i, 2)) <= Val(My.Forms.maincad.CadData(i, 4)) Then
-                                    My.Forms.maincad.wyy1 = Val(My.Forms.maincad.CadData(i, 2))
-                                    My.Forms.maincad.wyy2 = Val(My.Forms.maincad.CadData(i, 4))
+                                If Val(ma.mh.CadData(i, 2)) <= Val(ma.mh.CadData(i, 4)) Then
+                                    ma.mh.wyy1 = Val(ma.mh.CadData(i, 2))
+                                    ma.mh.wyy2 = Val(ma.mh.CadData(i, 4))
                                 Else
-                                    My.Forms.maincad.wyy2 = Val(My.Forms.maincad.CadData(i, 2))
-                                    My.Forms.maincad.wyy1 = Val(My.Forms.maincad.CadData(i, 4))
+                                    ma.mh.wyy2 = Val(ma.mh.CadData(i, 2))
+                                    ma.mh.wyy1 = Val(ma.mh.CadData(i, 4))
                                 End If
                             ElseIf cnt = 2 Or cnt = 3 Or cnt = 4 Then
-                                If Val(My.Forms.maincad.CadData(i, 1)) <= Val(My.Forms.maincad.CadData(i, 3)) Then
-                                    If My.Forms.maincad.wxx1 > Val(My.Forms.maincad.CadData(i, 1)) Then
-                                        My.Forms.maincad.wxx1 = Val(My.Forms.maincad.CadData(i, 1))
+                                If Val(ma.mh.CadData(i, 1)) <= Val(ma.mh.CadData(i, 3)) Then
+                                    If ma.mh.wxx1 > Val(ma.mh.CadData(i, 1)) Then
+                                        ma.mh.wxx1 = Val(ma.mh.CadData(i, 1))
                                     End If
-                                    If My.Forms.maincad.wxx2 < Val(My.Forms.maincad.CadData(i, 3)) Then
-                                        My.Forms.maincad.wxx2 = Val(My.Forms.maincad.CadData(i, 3))
+                                    If ma.mh.wxx2 < Val(ma.mh.CadData(i, 3)) Then
+                                        ma.mh.wxx2 = Val(ma.mh.CadData(i, 3))
                                     End If
                                 Else
-                                    If My.Forms.maincad.wxx1 > Val(My.Forms.maincad.CadData(i, 3)) Then
-                                        My.Forms.maincad.wxx1 = Val(My.Forms.maincad.CadData(i, 3))
+                                    If ma.mh.wxx1 > Val(ma.mh.CadData(i, 3)) Then
+                                        ma.mh.wxx1 = Val(ma.mh.CadData(i, 3))
                                     End If
-                                    If My.Forms.maincad.wxx2 < Val(My.Forms.maincad.CadData(i, 1)) Then
-                                        My.Forms.maincad.wxx2 = Val(My.Forms.maincad.CadData(i, 1))
+                                    If ma.mh.wxx2 < Val(ma.mh.CadData(i, 1)) Then
+                                        ma.mh.wxx2 = Val(ma.mh.CadData(i, 1))
                                     End If
                                 End If
 
-                                If Val(My.Forms.maincad.CadData(i, 2)) <= Val(My.Forms.maincad.CadData(i, 4)) Then
-                                    If My.Forms.maincad.wyy1 > Val(My.Forms.maincad.CadData(i, 2)) Then
-                                        My.Forms.maincad.wyy1 = Val(My.Forms.maincad.CadData(i, 2))
+                                If Val(ma.mh.CadData(i, 2)) <= Val(ma.mh.CadData(i, 4)) Then
+                                    If ma.mh.wyy1 > Val(ma.mh.CadData(i, 2)) Then
+                                        ma.mh.wyy1 = Val(ma.mh.CadData(i, 2))
                                     End If
-                                    If My.Forms.maincad.wyy2 < Val(My.Forms.maincad.CadData(i, 4)) Then
-                                        My.Forms.maincad.wyy2 = Val(My.Forms.maincad.CadData(i, 4))
+                                    If ma.mh.wyy2 < Val(ma.mh.CadData(i, 4)) Then
+                                        ma.mh.wyy2 = Val(ma.mh.CadData(i, 4))
                                     End If
                                 Else
-                                    If My.Forms.maincad.wyy1 > Val(My.Forms.maincad.CadData(i, 4)) Then
-                                        My.Forms.maincad.wyy1 = Val(My.Forms.maincad.CadData(i, 4))
+                                    If ma.mh.wyy1 > Val(ma.mh.CadData(i, 4)) Then
+                                        ma.mh.wyy1 = Val(ma.mh.CadData(i, 4))
                                     End If
-                                    If My.Forms.maincad.wyy2 < Val(My.Forms.maincad.CadData(i, 2)) Then
-                                        My.Forms.maincad.wyy2 = Val(My.Forms.maincad.CadData(i, 2))
+                                    If ma.mh.wyy2 < Val(ma.mh.CadData(i, 2)) Then
+                                        ma.mh.wyy2 = Val(ma.mh.CadData(i, 2))
                                     End If
                                 End If
                             End If
                             If cnt = 4 Then
                                 ' The label is the raw column 5 of the fourth counted line,
                                 ' numeric or not.
-                                labelText = My.Forms.maincad.CadData(i, 5)
+                                labelText = ma.mh.CadData(i, 5)
                                 ' SitumeiHyoji is written to maincad for every group that reaches
                                 ' four lines, even when the room-name option is off. A value of 1
                                 ' hides that group's label.
-                                My.Forms.maincad.SitumeiHyoji = My.Forms.maincad.CadData(i, 14)
+                                ma.mh.SitumeiHyoji = ma.mh.CadData(i, 14)
                                 If My.Forms.maincad.部屋名表示ToolStripMenuItem.Checked = True Then
-                                    If My.Forms.maincad.SitumeiHyoji = 1 Then
+                                    If ma.mh.SitumeiHyoji = 1 Then
                                         Exit For
                                     End If
                                     g.ScaleTransform(1.0F, -1.0F)
-                                    xy(1) = Int((Val(My.Forms.maincad.wxx1) + Val(My.Forms.maincad.wxx2)) / 2)
-                                    xy(2) = Int((Val(My.Forms.maincad.wyy1) + Val(My.Forms.maincad.wyy2)) / 2)
+                                    xy(1) = Int((Val(ma.mh.wxx1) + Val(ma.mh.wxx2)) / 2)
+                                    xy(2) = Int((Val(ma.mh.wyy1) + Val(ma.mh.wyy2)) / 2)
                                     '指定位置に描画する文字列の位置を調整
                                     strSize = g.MeasureString(labelText, fnt, 3000, sf)
                                     strX = CSng((xy(1) - Math.Round(strSize.Width / 2, 0)))
@@ -662,35 +662,35 @@ Partial Public Class insatu
                     End If
                 Next
             Next
-            For k = 1 To My.Forms.maincad.Kaku4Count
+            For k = 1 To ma.mh.Kaku4Count
                 cnt = 0
-                For i = 1 To My.Forms.maincad.LineCount
-                    If My.Forms.maincad.CadData(i, 9) = k And _
-                    My.Forms.maincad.CadData(i, 8) = bpn And _
-                    My.Forms.maincad.CadData(i, 0) = 2 And _
-                    My.Forms.maincad.CadData(i, 11) <> 0 Then
+                For i = 1 To ma.mh.LineCount
+                    If ma.mh.CadData(i, 9) = k And _
+                    ma.mh.CadData(i, 8) = bpn And _
+                    ma.mh.CadData(i, 0) = 2 And _
+                    ma.mh.CadData(i, 11) <> 0 Then
                         kind = ""
-                        If Val(My.Forms.maincad.CadData(i, 5)) = 0 Then kind = My.Forms.maincad.CadData(i, 5)
+                        If Val(ma.mh.CadData(i, 5)) = 0 Then kind = ma.mh.CadData(i, 5)
                         If kind <> ma.ml.ҹ() Then '壁種類
                             cnt = cnt + 1
                             If cnt = 1 Then
-                                bqa(0, 0) = My.Forms.maincad.CadData(i, 1)
-                                bqa(0, 1) = My.Forms.maincad.CadData(i, 2)
+                                bqa(0, 0) = ma.mh.CadData(i, 1)
+                                bqa(0, 1) = ma.mh.CadData(i, 2)
                             ElseIf cnt = 2 Then
-                                bqa(1, 0) = My.Forms.maincad.CadData(i, 1)
-                                bqa(1, 1) = My.Forms.maincad.CadData(i, 2)
+                                bqa(1, 0) = ma.mh.CadData(i, 1)
+                                bqa(1, 1) = ma.mh.CadData(i, 2)
                             ElseIf cnt = 3 Then
-                                bqa(2, 0) = My.Forms.maincad.CadData(i, 1)
-                                bqa(2, 1) = My.Forms.maincad.CadData(i, 2)
+                                bqa(2, 0) = ma.mh.CadData(i, 1)
+                                bqa(2, 1) = ma.mh.CadData(i, 2)
                             ElseIf cnt = 4 Then
-                                bqa(3, 0) = My.Forms.maincad.CadData(i, 1)
-                                bqa(3, 1) = My.Forms.maincad.CadData(i, 2)
+                                bqa(3, 0) = ma.mh.CadData(i, 1)
+                                bqa(3, 1) = ma.mh.CadData(i, 2)
                             End If
                             If cnt = 4 Then
-                                labelText = My.Forms.maincad.CadData(i, 5)
-                                My.Forms.maincad.SitumeiHyoji = My.Forms.maincad.CadData(i, 14)
+                                labelText = ma.mh.CadData(i, 5)
+                                ma.mh.SitumeiHyoji = ma.mh.CadData(i, 14)
                                 If My.Forms.maincad.部屋名表示ToolStripMenuItem.Checked = True Then
-                                    If My.Forms.maincad.SitumeiHyoji = 1 Then
+                                    If ma.mh.SitumeiHyoji = 1 Then
                                         Exit For
                                     End If
                                     ' A label equal to ma.ml.kfb() is not drawn.
@@ -716,34 +716,34 @@ Partial Public Class insatu
             Next
         End If
 
-        If My.Forms.maincad.Kaku3Count > 0 Then
-            For k = 1 To My.Forms.maincad.Kaku3Count
+        If ma.mh.Kaku3Count > 0 Then
+            For k = 1 To ma.mh.Kaku3Count
                 cnt = 0
-                For i = 1 To My.Forms.maincad.LineCount
-                    If My.Forms.maincad.CadData(i, 9) = k And _
-                    My.Forms.maincad.CadData(i, 8) = bpn And _
-                     My.Forms.maincad.CadData(i, 0) = 5 Then
+                For i = 1 To ma.mh.LineCount
+                    If ma.mh.CadData(i, 9) = k And _
+                    ma.mh.CadData(i, 8) = bpn And _
+                     ma.mh.CadData(i, 0) = 5 Then
                         kind = ""
-                        If Val(My.Forms.maincad.CadData(i, 5)) = 0 Then kind = My.Forms.maincad.CadData(i, 5)
+                        If Val(ma.mh.CadData(i, 5)) = 0 Then kind = ma.mh.CadData(i, 5)
                         If kind <> ma.ml.ҹ() Then '壁種類
                             cnt = cnt + 1
                             If cnt = 1 Then
-                                bsl(0) = My.Forms.maincad.CadData(i, 1)
-                                bsm(0) = My.Forms.maincad.CadData(i, 2)
-                                bsl(3) = My.Forms.maincad.CadData(i, 1)
-                                bsm(3) = My.Forms.maincad.CadData(i, 2)
+                                bsl(0) = ma.mh.CadData(i, 1)
+                                bsm(0) = ma.mh.CadData(i, 2)
+                                bsl(3) = ma.mh.CadData(i, 1)
+                                bsm(3) = ma.mh.CadData(i, 2)
                             ElseIf cnt = 2 Then
-                                bsl(1) = My.Forms.maincad.CadData(i, 1)
-                                bsm(1) = My.Forms.maincad.CadData(i, 2)
+                                bsl(1) = ma.mh.CadData(i, 1)
+                                bsm(1) = ma.mh.CadData(i, 2)
                             ElseIf cnt = 3 Then
-                                bsl(2) = My.Forms.maincad.CadData(i, 1)
-                                bsm(2) = My.Forms.maincad.CadData(i, 2)
+                                bsl(2) = ma.mh.CadData(i, 1)
+                                bsm(2) = ma.mh.CadData(i, 2)
                             End If
                             If cnt = 3 Then
-                                labelText = My.Forms.maincad.CadData(i, 5)
-                                My.Forms.maincad.SitumeiHyoji = My.Forms.maincad.CadData(i, 14)
+                                labelText = ma.mh.CadData(i, 5)
+                                ma.mh.SitumeiHyoji = ma.mh.CadData(i, 14)
                                 If My.Forms.maincad.部屋名表示ToolStripMenuItem.Checked = True Then
-                                    If My.Forms.maincad.SitumeiHyoji = 1 Then
+                                    If ma.mh.SitumeiHyoji = 1 Then
                                         Exit For
                                     End If
                                     If labelText = ma.ml.kfb() Then Exit For
@@ -770,22 +770,22 @@ Partial Public Class insatu
 
         ' As in the backdrop pass, only the first matching line of each code-500 group is read,
         ' and its columns 12 and 13 place the label.
-        If My.Forms.maincad.TakakuYukaCount > 0 Then
-            For k = 1 To My.Forms.maincad.TakakuYukaCount
+        If ma.mh.TakakuYukaCount > 0 Then
+            For k = 1 To ma.mh.TakakuYukaCount
                 cnt = 0
-                For i = 1 To My.Forms.maincad.LineCount
-                    If My.Forms.maincad.CadData(i, 9) = k And _
-                    My.Forms.maincad.CadData(i, 8) = bpn And _
-                    My.Forms.maincad.CadData(i, 0) = 500 Then
+                For i = 1 To ma.mh.LineCount
+                    If ma.mh.CadData(i, 9) = k And _
+                    ma.mh.CadData(i, 8) = bpn And _
+                    ma.mh.CadData(i, 0) = 500 Then
                         kind = ""
-                        If Val(My.Forms.maincad.CadData(i, 5)) = 0 Then kind = My.Forms.maincad.CadData(i, 5)
+                        If Val(ma.mh.CadData(i, 5)) = 0 Then kind = ma.mh.CadData(i, 5)
                         If kind <> ma.ml.ҹ() Then '壁種類
-                            labelText = My.Forms.maincad.CadData(i, 5)
-                            My.Forms.maincad.SitumeiHyoji = My.Forms.maincad.CadData(i, 14)
-                            posX = My.Forms.maincad.CadData(i, 12)
-                            posY = My.Forms.maincad.CadData(i, 13)
+                            labelText = ma.mh.CadData(i, 5)
+                            ma.mh.SitumeiHyoji = ma.mh.CadData(i, 14)
+                            posX = ma.mh.CadData(i, 12)
+                            posY = ma.mh.CadData(i, 13)
                             If My.Forms.maincad.部屋名表示ToolStripMenuItem.Checked = True Then
-                                If My.Forms.maincad.SitumeiHyoji = 1 Then
+                                If ma.mh.SitumeiHyoji = 1 Then
                                     Exit For
                                 End If
                                 If labelText = ma.ml.kfb() Then Exit For
@@ -812,14 +812,14 @@ Partial Public Class insatu
         ' column 3 is not read.
         If bpk = 1 Then
             ' Exiting is safe here because nothing else is drawn after this point.
-            If My.Forms.maincad.MensekiCount = 0 Then Exit Sub
-            For i = 0 To My.Forms.maincad.MensekiCount - 1
-                If Val(My.Forms.maincad.MensekiData(i, 0)) = bpn Then
+            If ma.mh.MensekiCount = 0 Then Exit Sub
+            For i = 0 To ma.mh.MensekiCount - 1
+                If Val(ma.mh.MensekiData(i, 0)) = bpn Then
                     ' Types 2 and 3 go down first, then type 4 and then type 1, so where lines
                     ' overlap, type 1 is on top. Types outside 1 to 4 are never drawn.
-                    If Val(My.Forms.maincad.MensekiData(i, 7)) = 2 Then
+                    If Val(ma.mh.MensekiData(i, 7)) = 2 Then
                         linePen = New Pen(ColorTranslator.FromOle(RGB(153, 51, 204)))
-                    ElseIf Val(My.Forms.maincad.MensekiData(i, 7)) = 3 Then
+                    ElseIf Val(ma.mh.MensekiData(i, 7)) = 3 Then
                         linePen = New Pen(ColorTranslator.FromOle(RGB(204, 153, 102)))
                     Else
                         Continue For
@@ -827,37 +827,37 @@ Partial Public Class insatu
                     ' At width 120 these lines are much wider than the plan lines and sit over
                     ' them.
                     linePen.Width = 120
-                    xy(1) = Int(Val(My.Forms.maincad.MensekiData(i, 1)))
-                    xy(2) = Int(Val(My.Forms.maincad.MensekiData(i, 2)))
-                    xy(3) = Int(Val(My.Forms.maincad.MensekiData(i, 4)))
-                    xy(4) = Int(Val(My.Forms.maincad.MensekiData(i, 5)))
+                    xy(1) = Int(Val(ma.mh.MensekiData(i, 1)))
+                    xy(2) = Int(Val(ma.mh.MensekiData(i, 2)))
+                    xy(3) = Int(Val(ma.mh.MensekiData(i, 4)))
+                    xy(4) = Int(Val(ma.mh.MensekiData(i, 5)))
                     g.DrawLine(linePen, xy(1), xy(2), xy(3), xy(4))
                 End If
             Next
 
-            For i = 0 To My.Forms.maincad.MensekiCount - 1
-                If Val(My.Forms.maincad.MensekiData(i, 0)) = bpn Then
-                    If Val(My.Forms.maincad.MensekiData(i, 7)) = 4 Then
+            For i = 0 To ma.mh.MensekiCount - 1
+                If Val(ma.mh.MensekiData(i, 0)) = bpn Then
+                    If Val(ma.mh.MensekiData(i, 7)) = 4 Then
                         linePen = New Pen(ColorTranslator.FromOle(RGB(0, 128, 0)))
                         linePen.Width = 120
-                        xy(1) = Int(Val(My.Forms.maincad.MensekiData(i, 1)))
-                        xy(2) = Int(Val(My.Forms.maincad.MensekiData(i, 2)))
-                        xy(3) = Int(Val(My.Forms.maincad.MensekiData(i, 4)))
-                        xy(4) = Int(Val(My.Forms.maincad.MensekiData(i, 5)))
+                        xy(1) = Int(Val(ma.mh.MensekiData(i, 1)))
+                        xy(2) = Int(Val(ma.mh.MensekiData(i, 2)))
+                        xy(3) = Int(Val(ma.mh.MensekiData(i, 4)))
+                        xy(4) = Int(Val(ma.mh.MensekiData(i, 5)))
                         g.DrawLine(linePen, xy(1), xy(2), xy(3), xy(4))
                     End If
                 End If
             Next
 
-            For i = 0 To My.Forms.maincad.MensekiCount - 1
-                If Val(My.Forms.maincad.MensekiData(i, 0)) = bpn Then
-                    If Val(My.Forms.maincad.MensekiData(i, 7)) = 1 Then
+            For i = 0 To ma.mh.MensekiCount - 1
+                If Val(ma.mh.MensekiData(i, 0)) = bpn Then
+                    If Val(ma.mh.MensekiData(i, 7)) = 1 Then
                         linePen = New Pen(ColorTranslator.FromOle(RGB(0, 0, 255)))
                         linePen.Width = 120
-                        xy(1) = Int(Val(My.Forms.maincad.MensekiData(i, 1)))
-                        xy(2) = Int(Val(My.Forms.maincad.MensekiData(i, 2)))
-                        xy(3) = Int(Val(My.Forms.maincad.MensekiData(i, 4)))
-                        xy(4) = Int(Val(My.Forms.maincad.MensekiData(i, 5)))
+                        xy(1) = Int(Val(ma.mh.MensekiData(i, 1)))
+                        xy(2) = Int(Val(ma.mh.MensekiData(i, 2)))
+                        xy(3) = Int(Val(ma.mh.MensekiData(i, 4)))
+                        xy(4) = Int(Val(ma.mh.MensekiData(i, 5)))
                         g.DrawLine(linePen, xy(1), xy(2), xy(3), xy(4))
                     End If
                 End If
@@ -866,26 +866,26 @@ Partial Public Class insatu
         ElseIf bpk = 2 Then
 
             ' Type 2 is drawn first and type 1 over it. Other types are not drawn.
-            If My.Forms.maincad.KabetyoCount = 0 Then Exit Sub
-            For i = 0 To My.Forms.maincad.KabetyoCount - 1
-                If Val(My.Forms.maincad.KabetyoData(i, 0)) = bpn AndAlso Val(My.Forms.maincad.KabetyoData(i, 7)) = 2 Then
+            If ma.mh.KabetyoCount = 0 Then Exit Sub
+            For i = 0 To ma.mh.KabetyoCount - 1
+                If Val(ma.mh.KabetyoData(i, 0)) = bpn AndAlso Val(ma.mh.KabetyoData(i, 7)) = 2 Then
                     linePen = New Pen(ColorTranslator.FromOle(RGB(153, 51, 204)))
                     linePen.Width = 120
-                    xy(1) = Int(Val(My.Forms.maincad.KabetyoData(i, 1)))
-                    xy(2) = Int(Val(My.Forms.maincad.KabetyoData(i, 2)))
-                    xy(3) = Int(Val(My.Forms.maincad.KabetyoData(i, 4)))
-                    xy(4) = Int(Val(My.Forms.maincad.KabetyoData(i, 5)))
+                    xy(1) = Int(Val(ma.mh.KabetyoData(i, 1)))
+                    xy(2) = Int(Val(ma.mh.KabetyoData(i, 2)))
+                    xy(3) = Int(Val(ma.mh.KabetyoData(i, 4)))
+                    xy(4) = Int(Val(ma.mh.KabetyoData(i, 5)))
                     g.DrawLine(linePen, xy(1), xy(2), xy(3), xy(4))
                 End If
             Next
-            For i = 0 To My.Forms.maincad.KabetyoCount - 1
-                If Val(My.Forms.maincad.KabetyoData(i, 0)) = bpn AndAlso Val(My.Forms.maincad.KabetyoData(i, 7)) = 1 Then
+            For i = 0 To ma.mh.KabetyoCount - 1
+                If Val(ma.mh.KabetyoData(i, 0)) = bpn AndAlso Val(ma.mh.KabetyoData(i, 7)) = 1 Then
                     linePen = New Pen(ColorTranslator.FromOle(RGB(0, 0, 255)))
                     linePen.Width = 120
-                    xy(1) = Int(Val(My.Forms.maincad.KabetyoData(i, 1)))
-                    xy(2) = Int(Val(My.Forms.maincad.KabetyoData(i, 2)))
-                    xy(3) = Int(Val(My.Forms.maincad.KabetyoData(i, 4)))
-                    xy(4) = Int(Val(My.Forms.maincad.KabetyoData(i, 5)))
+                    xy(1) = Int(Val(ma.mh.KabetyoData(i, 1)))
+                    xy(2) = Int(Val(ma.mh.KabetyoData(i, 2)))
+                    xy(3) = Int(Val(ma.mh.KabetyoData(i, 4)))
+                    xy(4) = Int(Val(ma.mh.KabetyoData(i, 5)))
                     g.DrawLine(linePen, xy(1), xy(2), xy(3), xy(4))
                 End If
             Next

@@ -8,9 +8,9 @@ Partial Public Class insatu
     Dim tmppath As String
 
     Private Sub ISAP_Chk()
-        If mwMain.stuvwxy Then
+        If ma.mh.stuvwxy Then
             Me.Close()
-            mwMain.AP終了Chk = True
+            ma.mh.AP終了Chk = True
             System.Windows.Forms.Application.Exit()
         End If
     End Sub
@@ -18,7 +18,7 @@ Partial Public Class insatu
     Private Sub Check柱負担面積図_CheckedChanged_0_(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check柱負担面積図.CheckedChanged
         ' The toggle acts only under KeisanHoho 11, with HasiraHutanCount above 0 and maincad's
         ' option on.
-        If mwMain.KeisanHoho = 11 And mwMain.HasiraHutanCount > 0 And maincad.Check柱負担5印刷.Checked Then
+        If ma.mh.KeisanHoho = 11 And ma.mh.HasiraHutanCount > 0 And maincad.Check柱負担5印刷.Checked Then
             If Check柱負担面積図.Checked Then
                 GroupBox8.Enabled = True
                 ' 全部 is the default whenever the group is enabled.

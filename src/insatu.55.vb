@@ -22,7 +22,7 @@ Partial Public Class insatu
             内容付加 = ""
         Else
             Me.Close()
-            表示用.AP終了Chk = True
+            ma.mh.AP終了Chk = True
             Application.Exit()
 
         End If
@@ -47,7 +47,7 @@ Partial Public Class insatu
 
         fontHeight = 9
         ' フォント作成
-        Font = New Font(表示用.InsatuFont, fontHeight, FontStyle.Regular)
+        Font = New Font(ma.mh.InsatuFont, fontHeight, FontStyle.Regular)
 
         ' 文字列描画位置
         Dim x As Single
@@ -65,21 +65,21 @@ Partial Public Class insatu
         ' Small printer offsets are subtracted from the margin. For example, 印刷左 = 3 gives PLeft =
         ' 17. Offsets above 5 fall back to a fixed 15.
         If 印刷左 <= 5 Then
-            表示用.PLeft = 20 - 印刷左
+            ma.mh.PLeft = 20 - 印刷左
         Else
-            表示用.PLeft = 15
+            ma.mh.PLeft = 15
         End If
 
         If 印刷上 <= 5 Then
-            表示用.PTop = 16 - 印刷上
+            ma.mh.PTop = 16 - 印刷上
         Else
-            表示用.PTop = 11
+            ma.mh.PTop = 11
         End If
 
 
         ' Centre-bottom numbering moves the whole layout 4 mm left.
         If Check頁印刷中央下.Checked Then
-            表示用.PLeft -= 4
+            ma.mh.PLeft -= 4
         End If
 
 
@@ -87,68 +87,68 @@ Partial Public Class insatu
 
         Dim タイトル As String = ""
 
-        タイトル = タイトル01.Λҹ & Mid(表示用.VERSION, 5)
+        タイトル = タイトル01.Λҹ & Mid(ma.mh.VERSION, 5)
         If Val(印刷画面種類) = 0 Then
-            内容 = タイトル01.nsp & タイトル & 表示用.VERSIONSUB & タイトル01.mfo
+            内容 = タイトル01.nsp & タイトル & ma.mh.VERSIONSUB & タイトル01.mfo
         Else
-            内容 = 印刷画面種類 & タイトル01.ΛҺ & タイトル & 表示用.VERSIONSUB & タイトル01.mfo
+            内容 = 印刷画面種類 & タイトル01.ΛҺ & タイトル & ma.mh.VERSIONSUB & タイトル01.mfo
         End If
 
 
         ' The method suffix is added only for KeisanHoho 11 or 12. For 12, a 建物重量選択3Chk value
         ' outside 1 to 3 adds nothing.
-        If 表示用.KeisanHoho = 11 Then
-            If 表示用.建物重量選択Chk = True Then
+        If ma.mh.KeisanHoho = 11 Then
+            If ma.mh.建物重量選択Chk = True Then
                 内容 &= タイトル01.Λһ()
             Else
                 内容 &= タイトル01.ΛӘ()
             End If
-        ElseIf 表示用.KeisanHoho = 12 Then
-            If 表示用.建物重量選択3Chk = 1 Then
+        ElseIf ma.mh.KeisanHoho = 12 Then
+            If ma.mh.建物重量選択3Chk = 1 Then
                 内容 &= タイトル01.Λә()
-            ElseIf 表示用.建物重量選択3Chk = 2 Then
+            ElseIf ma.mh.建物重量選択3Chk = 2 Then
                 内容 &= タイトル01.ΛӨ()
-            ElseIf 表示用.建物重量選択3Chk = 3 Then
+            ElseIf ma.mh.建物重量選択3Chk = 3 Then
                 内容 &= タイトル01.Λө()
             End If
         End If
 
         fontHeight = 8
-        Font = New Font(表示用.InsatuFont, fontHeight, FontStyle.Regular)
-        x = 表示用.PLeft
+        Font = New Font(ma.mh.InsatuFont, fontHeight, FontStyle.Regular)
+        x = ma.mh.PLeft
 
         ' Header rows are 3 mm apart. At scale 1.4 they start at PTop-5; otherwise they start at
         ' PTop-10.
         If 印刷倍率 = 1.4 Then
-            y = 表示用.PTop - 5
+            y = ma.mh.PTop - 5
         Else
 
-            y = 表示用.PTop - 10
+            y = ma.mh.PTop - 10
         End If
         ' 文字列を描画
         e.DrawString(内容, Font, Brushes.Black, x, y)
 
-        内容 = 表示用.Komoku(0)
+        内容 = ma.mh.Komoku(0)
 
-        x = 表示用.PLeft
+        x = ma.mh.PLeft
         If 印刷倍率 = 1.4 Then
-            y = 表示用.PTop - 2
+            y = ma.mh.PTop - 2
 
         Else
-            y = 表示用.PTop - 7
+            y = ma.mh.PTop - 7
         End If
         ' 文字列を描画
         e.DrawString(内容, Font, Brushes.Black, x, y)
 
         If 印刷付加 = 1 Then
-            If 表示用.Komoku(7) <> "" Then  '######1.4.3.0 コメント欄追加
-                内容 = タイトル01.sne() & 表示用.Komoku(7)
+            If ma.mh.Komoku(7) <> "" Then  '######1.4.3.0 コメント欄追加
+                内容 = タイトル01.sne() & ma.mh.Komoku(7)
 
-                x = 表示用.PLeft
+                x = ma.mh.PLeft
                 If 印刷倍率 = 1.4 Then
-                    y = 表示用.PTop + 1
+                    y = ma.mh.PTop + 1
                 Else
-                    y = 表示用.PTop - 4
+                    y = ma.mh.PTop - 4
                 End If
                 ' 文字列を描画
                 e.DrawString(内容, Font, Brushes.Black, x, y)
@@ -158,23 +158,23 @@ Partial Public Class insatu
 
             ' Item 4 takes the row below the comment when item 7 is present, or the comment's row
             ' when it is not.
-            If 表示用.Komoku(4) <> "" Then
-                内容 = タイトル01.snf() & 表示用.Komoku(4)
-                If 表示用.Komoku(7) <> "" Then
+            If ma.mh.Komoku(4) <> "" Then
+                内容 = タイトル01.snf() & ma.mh.Komoku(4)
+                If ma.mh.Komoku(7) <> "" Then
                     If 印刷倍率 = 1.4 Then
-                        y = 表示用.PTop + 4
+                        y = ma.mh.PTop + 4
                     Else
-                        y = 表示用.PTop - 1
+                        y = ma.mh.PTop - 1
                     End If
                 Else
                     If 印刷倍率 = 1.4 Then
-                        y = 表示用.PTop + 1
+                        y = ma.mh.PTop + 1
                     Else
-                        y = 表示用.PTop - 4
+                        y = ma.mh.PTop - 4
                     End If
                 End If
 
-                x = 表示用.PLeft
+                x = ma.mh.PLeft
                 ' 文字列を描画
                 e.DrawString(内容, Font, Brushes.Black, x, y)
             End If
@@ -193,28 +193,28 @@ Partial Public Class insatu
             s = e.MeasureString(内容付加, Font, 5000, sf)
 
             x = 205 - s.Width / 2
-            y = 表示用.PTop + 40 - s.Height / 2
+            y = ma.mh.PTop + 40 - s.Height / 2
 
             ' 文字列を描画
             e.DrawString(内容付加, Font, Brushes.Gray, x, y)
             x = 205 - s.Width / 2
-            y = 表示用.PTop + 90 - s.Height / 2
+            y = ma.mh.PTop + 90 - s.Height / 2
 
             ' 文字列を描画
             e.DrawString(内容付加, Font, Brushes.Gray, x, y)
 
             x = 205 - s.Width / 2
-            y = 表示用.PTop + 140 - s.Height / 2
+            y = ma.mh.PTop + 140 - s.Height / 2
             ' 文字列を描画
             e.DrawString(内容付加, Font, Brushes.Gray, x, y)
             x = 205 - s.Width / 2
-            y = 表示用.PTop + 190 - s.Height / 2
+            y = ma.mh.PTop + 190 - s.Height / 2
             ' 文字列を描画
             e.DrawString(内容付加, Font, Brushes.Gray, x, y)
 
             計算日付 = 内容付加
             x = 205 - s.Width / 2
-            y = 表示用.PTop + 240 - s.Height / 2
+            y = ma.mh.PTop + 240 - s.Height / 2
             ' 文字列を描画
             e.DrawString(内容付加, Font, Brushes.Gray, x, y)
         Else
@@ -225,32 +225,32 @@ Partial Public Class insatu
             s = e.MeasureString(内容付加, Font, 5000, sf)
 
             x = 105 - s.Width / 2
-            y = 表示用.PTop + 40 - s.Height / 2
+            y = ma.mh.PTop + 40 - s.Height / 2
 
             ' 文字列を描画
             e.DrawString(内容付加, Font, Brushes.Gray, x, y)
             x = 105 - s.Width / 2
-            y = 表示用.PTop + 90 - s.Height / 2
+            y = ma.mh.PTop + 90 - s.Height / 2
 
             ' 文字列を描画
             e.DrawString(内容付加, Font, Brushes.Gray, x, y)
 
             x = 105 - s.Width / 2
-            y = 表示用.PTop + 140 - s.Height / 2
+            y = ma.mh.PTop + 140 - s.Height / 2
             ' 文字列を描画
             e.DrawString(内容付加, Font, Brushes.Gray, x, y)
             計算日付 = 内容付加
             x = 105 - s.Width / 2
-            y = 表示用.PTop + 190 - s.Height / 2
+            y = ma.mh.PTop + 190 - s.Height / 2
             ' 文字列を描画
             e.DrawString(内容付加, Font, Brushes.Gray, x, y)
             x = 105 - s.Width / 2
-            y = 表示用.PTop + 240 - s.Height / 2
+            y = ma.mh.PTop + 240 - s.Height / 2
             ' 文字列を描画
             e.DrawString(内容付加, Font, Brushes.Gray, x, y)
         End If
         fontHeight = 10.5
-        Font = New Font(表示用.InsatuFont, fontHeight, FontStyle.Regular)
+        Font = New Font(ma.mh.InsatuFont, fontHeight, FontStyle.Regular)
         '印刷中央下段
         If Checkページ印刷.Checked Then
 
@@ -284,11 +284,11 @@ Partial Public Class insatu
                 ' Only scale 1 uses the narrow width. Any other scale centres at PLeft+180. The
                 ' text's bottom edge sits at PTop+275.
                 If 印刷倍率 = 1 Then
-                    x = 表示用.PLeft + 90 - s.Width / 2
+                    x = ma.mh.PLeft + 90 - s.Width / 2
                 Else
-                    x = 表示用.PLeft + 180 - s.Width / 2
+                    x = ma.mh.PLeft + 180 - s.Width / 2
                 End If
-                y = 表示用.PTop + 275 - s.Height
+                y = ma.mh.PTop + 275 - s.Height
 
 
                 ' 文字列を描画
@@ -299,11 +299,11 @@ Partial Public Class insatu
                 ' scale is not 1.
                 s = e.MeasureString(内容, Font, 1000, sf)
                 If 印刷倍率 = 1 Then
-                    x = 表示用.PLeft + 175 - s.Width
+                    x = ma.mh.PLeft + 175 - s.Width
                 Else
-                    x = 表示用.PLeft + 385 - s.Width
+                    x = ma.mh.PLeft + 385 - s.Width
                 End If
-                y = 表示用.PTop - 10
+                y = ma.mh.PTop - 10
 
                 ' 文字列を描画
                 e.DrawString(内容, Font, Brushes.Black, x, y)

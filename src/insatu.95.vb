@@ -168,7 +168,7 @@ Partial Public Class insatu
                     ' Source of the gridline label, in priority order: the custom-name menu, then
                     ' the default menu, then the YJikumei setting. X rows use SinData type 2 and
                     ' YJikumei. Y rows use type 1 and XJikumei.
-                    If md.Forms.maincad.任意軸名ToolStripMenuItem.Checked = True Then
+                    If My.Forms.maincad.任意軸名ToolStripMenuItem.Checked = True Then
                         If Val(mh.YukaBairituKeisan2X(ad, 0)) > 0 Then
                             For ae = 1 To mh.SinCount
                                 ' If more than one SinData row matches, the last match wins.
@@ -177,7 +177,7 @@ Partial Public Class insatu
                         Else
                             btv = ""
                         End If
-                    ElseIf md.Forms.maincad.デフォルトToolStripMenuItem.Checked Then
+                    ElseIf My.Forms.maincad.デフォルトToolStripMenuItem.Checked Then
                         btv = ml.kji() & mh.YukaBairituKeisan2X(ad, 0) '  "通り芯記号"
                     Else
                         If mh.YJikumei = 0 Then btv = ml.kji() & mh.YukaBairituKeisan2X(ad, 0)
@@ -354,7 +354,7 @@ Partial Public Class insatu
             For ad = 0 To mh.YukaBairituCount2Y - 1
 
                 If mh.YukaBairituKeisan2Y(ad, 1) = (Val(ListBox1.Items(ac).ToString) - 500000) / 10 Then
-                    If md.Forms.maincad.任意軸名ToolStripMenuItem.Checked Then
+                    If My.Forms.maincad.任意軸名ToolStripMenuItem.Checked Then
                         If Val(mh.YukaBairituKeisan2Y(ad, 0)) > 0 Then
                             For ae = 1 To mh.SinCount
                                 If mh.SinData(ae, 0) = 1 And mh.SinData(ae, 9) = Val(mh.YukaBairituKeisan2Y(ad, 0)) Then btv = mh.SinData(ae, 18)
@@ -362,7 +362,7 @@ Partial Public Class insatu
                         Else
                             btv = ""
                         End If
-                    ElseIf md.Forms.maincad.デフォルトToolStripMenuItem.Checked Then
+                    ElseIf My.Forms.maincad.デフォルトToolStripMenuItem.Checked Then
                         btv = ml.kjh() & mh.YukaBairituKeisan2Y(ad, 0) '  "通り芯記号"
                     Else
                         If mh.XJikumei = 0 Then btv = ml.kjh() & mh.YukaBairituKeisan2Y(ad, 0)

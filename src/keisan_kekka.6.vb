@@ -20,8 +20,8 @@ Partial Public Class keisan_kekka
         ' If any floor's required wall amount is zero in either direction, leave before judging or
         ' filling ListView3. This also keeps the divisions below from dividing by zero. Floor j is
         ' read at index j + 1.
-        For i2 = 0 To DataB.Kaidate
-            If DataB.Seino_HituyoKabeRyoX(i2 + 1) = 0 Or DataB.Seino_HituyoKabeRyoY(i2 + 1) = 0 Then
+        For i2 = 0 To ma.mh.Kaidate
+            If ma.mh.Seino_HituyoKabeRyoX(i2 + 1) = 0 Or ma.mh.Seino_HituyoKabeRyoY(i2 + 1) = 0 Then
                 Exit Sub
             End If
         Next
@@ -31,14 +31,14 @@ Partial Public Class keisan_kekka
         ' label stays empty.
         k = 10
         m2 = ""
-        For j2 = 0 To DataB.Kaidate
+        For j2 = 0 To ma.mh.Kaidate
 
-            If DataB.Seino_HituyoKabeRyoX(j2 + 1) > DataB.Seino_SumKabeRyoX(j2 + 1) Then
+            If ma.mh.Seino_HituyoKabeRyoX(j2 + 1) > ma.mh.Seino_SumKabeRyoX(j2 + 1) Then
                 s(16) = cl_kiso.StrHanteiNg()
             End If
             ' Existing over required wall amount, cut down to two decimals: 12.345 / 10 gives
             ' 1.23.
-            n4 = Fix((DataB.Seino_SumKabeRyoX(j2 + 1) * 100) / DataB.Seino_HituyoKabeRyoX(j2 + 1)) / 100
+            n4 = Fix((ma.mh.Seino_SumKabeRyoX(j2 + 1) * 100) / ma.mh.Seino_HituyoKabeRyoX(j2 + 1)) / 100
 
             ' Strict comparison keeps the lower floor on ties.
             If k > n4 Then
@@ -55,14 +55,14 @@ Partial Public Class keisan_kekka
         ' Start below any non-negative eccentricity so the first floor is taken.
         k = -1
         m2 = ""
-        For j3 = 0 To DataB.Kaidate
+        For j3 = 0 To ma.mh.Kaidate
             ' Eccentricity is raised at two decimals before the limit check: 0.3012 becomes 0.31.
-            If Fix((DataB.Seino_HensinRituX(j3 + 1) * 100) + 0.9) / 100 > DataB.KyoyoHensinRitu Then
+            If Fix((ma.mh.Seino_HensinRituX(j3 + 1) * 100) + 0.9) / 100 > ma.mh.KyoyoHensinRitu Then
                 s(0) = cl_kiso.StrHanteiNg()
             End If
-            If k < DataB.Seino_HensinRituX(j3 + 1) Then
+            If k < ma.mh.Seino_HensinRituX(j3 + 1) Then
 
-                k = DataB.Seino_HensinRituX(j3 + 1)
+                k = ma.mh.Seino_HensinRituX(j3 + 1)
 
                 If j3 = 0 Then m2 = cl_kiso.StrKai1()
                 If j3 = 1 Then m2 = cl_kiso.StrKai2()
@@ -77,12 +77,12 @@ Partial Public Class keisan_kekka
         k = 10
         m2 = ""
 
-        For i3 = 0 To DataB.Kaidate
+        For i3 = 0 To ma.mh.Kaidate
 
-            If DataB.Seino_HituyoKabeRyoY(i3 + 1) > DataB.Seino_SumKabeRyoY(i3 + 1) Then
+            If ma.mh.Seino_HituyoKabeRyoY(i3 + 1) > ma.mh.Seino_SumKabeRyoY(i3 + 1) Then
                 s(18) = cl_kiso.StrHanteiNg()
             End If
-            n4 = Fix((DataB.Seino_SumKabeRyoY(i3 + 1) * 100) / DataB.Seino_HituyoKabeRyoY(i3 + 1)) / 100
+            n4 = Fix((ma.mh.Seino_SumKabeRyoY(i3 + 1) * 100) / ma.mh.Seino_HituyoKabeRyoY(i3 + 1)) / 100
 
             If k > n4 Then
                 k = n4
@@ -97,13 +97,13 @@ Partial Public Class keisan_kekka
         s(1) = cl_kiso.StrHanteiOk()
         k = -1
         m2 = ""
-        For i4 = 0 To DataB.Kaidate
-            If Fix((DataB.Seino_HensinRituY(i4 + 1) * 100) + 0.9) / 100 > DataB.KyoyoHensinRitu Then
+        For i4 = 0 To ma.mh.Kaidate
+            If Fix((ma.mh.Seino_HensinRituY(i4 + 1) * 100) + 0.9) / 100 > ma.mh.KyoyoHensinRitu Then
                 s(1) = cl_kiso.StrHanteiNg()
             End If
-            If k < DataB.Seino_HensinRituY(i4 + 1) Then
+            If k < ma.mh.Seino_HensinRituY(i4 + 1) Then
 
-                k = DataB.Seino_HensinRituY(i4 + 1)
+                k = ma.mh.Seino_HensinRituY(i4 + 1)
 
                 If i4 = 0 Then m2 = cl_kiso.StrKai1()
                 If i4 = 1 Then m2 = cl_kiso.StrKai2()
@@ -121,7 +121,7 @@ Partial Public Class keisan_kekka
         ListView3.Items(0).SubItems.Add(s(16) + cl_kiso.StrSeparator() + s(17))
         ListView3.Items(0).SubItems.Add(s(18) + cl_kiso.StrSeparator() + s(19))
         ListView3.Items.Add("")
-        ListView3.Items(1).SubItems.Add(cl_kiso.StrHensinTitleHead() + Format(DataB.KyoyoHensinRitu, cl_kiso.k_s_hanni_disp) + cl_kiso.StrHensinTitleTail())
+        ListView3.Items(1).SubItems.Add(cl_kiso.StrHensinTitleHead() + Format(ma.mh.KyoyoHensinRitu, cl_kiso.k_s_hanni_disp) + cl_kiso.StrHensinTitleTail())
         ListView3.Items(1).SubItems.Add(s(0) + cl_kiso.StrSeparator() + s(6))
         ListView3.Items(1).SubItems.Add(s(1) + cl_kiso.StrSeparator() + s(7))
 

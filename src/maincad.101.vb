@@ -32,8 +32,8 @@ Partial Public Class maincad
         fontSize = 220
         ' Text keeps the same size on screen when zoomed in. For example, a scaleFactor of 0.08
         ' gives Fix(220 * 0.04 / 0.08) = 110. At 0.04 or less the size stays 220.
-        If Globals.Cad.scaleFactor > 0.04 Then
-            fontSize = Fix(fontSize * 0.04 / Globals.Cad.scaleFactor)
+        If ma.mh.scaleFactor > 0.04 Then
+            fontSize = Fix(fontSize * 0.04 / ma.mh.scaleFactor)
 
         End If
 
@@ -42,23 +42,23 @@ Partial Public Class maincad
 
         fmt = New Drawing.StringFormat()
 
-        If Globals.Cad.SetugoKekkaKeisanCHK = False Then
+        If ma.mh.SetugoKekkaKeisanCHK = False Then
             '設定接合部計算しない時
 
 
             setugoFont = New System.Drawing.Font(Globals.Words.FontName(), fontSize, FontStyle.Bold)
-            For Kyo = 1 To Globals.Cad.LineCount
+            For Kyo = 1 To ma.mh.LineCount
                 ' Column 0 equal to 400 selects joint records on the current storey. Column 10
                 ' holds the label text.
-                If Globals.Cad.CadData(Kyo, 8) = Globals.Cad.Kaisu And Globals.Cad.CadData(Kyo, 0) = 400 Then
-                    SetugoNo = Globals.Cad.CadData(Kyo, 10)
+                If ma.mh.CadData(Kyo, 8) = ma.mh.Kaisu And ma.mh.CadData(Kyo, 0) = 400 Then
+                    SetugoNo = ma.mh.CadData(Kyo, 10)
                     ' Flipping Y makes text upright on the Y-up plan, so the label is drawn at
                     ' -pt(2). The second flip below restores the transform, because two flips
                     ' cancel. Each flip must stay paired with its restore.
                     iny.ScaleTransform(1, -1)
                     mBrush = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
-                    pt(1) = Int(Val(Globals.Cad.CadData(Kyo, 1))) '座標数値化①
-                    pt(2) = Int(Val(Globals.Cad.CadData(Kyo, 2))) '座標数値化①
+                    pt(1) = Int(Val(ma.mh.CadData(Kyo, 1))) '座標数値化①
+                    pt(2) = Int(Val(ma.mh.CadData(Kyo, 2))) '座標数値化①
 
                     SS = iny.MeasureString(SetugoNo, setugoFont, 3000, fmt)
                     bx = pt(1) + 100
@@ -73,7 +73,7 @@ Partial Public Class maincad
 
         Else
             '設定接合部計算する時
-            If Globals.Cad.KanaHyojiCHK = 3 Then
+            If ma.mh.KanaHyojiCHK = 3 Then
 
                 ' With calculation on, a KanaHyojiCHK of 3 draws nothing at all.
                 Exit Sub
@@ -81,23 +81,23 @@ Partial Public Class maincad
 
 
             ' Visits every joint on the SetugoTenX by SetugoTenY grid.
-            For jj = 0 To Globals.Cad.SetugoTenX - 1
-                For ii = 0 To Globals.Cad.SetugoTenY - 1
+            For jj = 0 To ma.mh.SetugoTenX - 1
+                For ii = 0 To ma.mh.SetugoTenY - 1
                     mBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
 
                     setugoFont = New System.Drawing.Font(Globals.Words.FontName(), fontSize, FontStyle.Regular)
 
-                    If Globals.Cad.Kaisu = 1 Then
-                        SetugoNo = Globals.Cad.Hyo3Kekka1(jj + 2, ii + 2)
+                    If ma.mh.Kaisu = 1 Then
+                        SetugoNo = ma.mh.Hyo3Kekka1(jj + 2, ii + 2)
 
                         ' The Fugo1 mark is removed only when FugoPrn1Chk is 0. This runs before
                         ' the Fugo2 test, so a stripped label is tested again.
-                        If Globals.Cad.FugoPrn1Chk = 0 And Strings.Left(SetugoNo, 1) = Globals.Words.Fugo1Mark() Then SetugoNo = Mid(SetugoNo, 2)
+                        If ma.mh.FugoPrn1Chk = 0 And Strings.Left(SetugoNo, 1) = Globals.Words.Fugo1Mark() Then SetugoNo = Mid(SetugoNo, 2)
 
                         ' A Fugo2 label is always blue and bold. FugoPrn2Chk decides only whether
                         ' its mark is printed.
                         If Strings.Left(SetugoNo, 1) = Globals.Words.Fugo2Mark() Then
-                            If Globals.Cad.FugoPrn2Chk = 0 Then
+                            If ma.mh.FugoPrn2Chk = 0 Then
                                 SetugoNo = Mid(SetugoNo, 2)
                             End If
                             mBrush = New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 255)))
@@ -107,12 +107,12 @@ Partial Public Class maincad
                         End If
 
 
-                    ElseIf Globals.Cad.Kaisu = 2 Then
-                        SetugoNo = Globals.Cad.Hyo3Kekka2(jj + 2, ii + 2)
-                        If Globals.Cad.FugoPrn1Chk = 0 And Strings.Left(SetugoNo, 1) = Globals.Words.Fugo1Mark() Then SetugoNo = Mid(SetugoNo, 2)
+                    ElseIf ma.mh.Kaisu = 2 Then
+                        SetugoNo = ma.mh.Hyo3Kekka2(jj + 2, ii + 2)
+                        If ma.mh.FugoPrn1Chk = 0 And Strings.Left(SetugoNo, 1) = Globals.Words.Fugo1Mark() Then SetugoNo = Mid(SetugoNo, 2)
 
                         If Strings.Left(SetugoNo, 1) = Globals.Words.Fugo2Mark() Then
-                            If Globals.Cad.FugoPrn2Chk = 0 Then
+                            If ma.mh.FugoPrn2Chk = 0 Then
                                 SetugoNo = Mid(SetugoNo, 2)
                             End If
                             mBrush = New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 255)))
@@ -122,7 +122,7 @@ Partial Public Class maincad
 
                     ' Joints whose label contains the Heimen mark are skipped entirely, with no
                     ' label, value or circle.
-                    If Globals.Cad.SetugoHeimenChk = 1 Then
+                    If ma.mh.SetugoHeimenChk = 1 Then
                         If InStr(SetugoNo, Globals.Words.HeimenMark()) > 0 Then
                             Continue For
                         End If
@@ -135,8 +135,8 @@ Partial Public Class maincad
                     ' Column 0 of Hyo3Kekka1 holds X and row 0 holds Y. Joint data starts at index
                     ' 2, while the NchiNyuroku arrays are offset by 1. Int rounds down, so -2.5
                     ' becomes -3.
-                    pt(1) = Int(Val(Globals.Cad.Hyo3Kekka1(jj + 2, 0))) '座標数値化①
-                    pt(2) = Int(Val(Globals.Cad.Hyo3Kekka1(0, ii + 2))) '座標数値化②
+                    pt(1) = Int(Val(ma.mh.Hyo3Kekka1(jj + 2, 0))) '座標数値化①
+                    pt(2) = Int(Val(ma.mh.Hyo3Kekka1(0, ii + 2))) '座標数値化②
                     SS = iny.MeasureString(SetugoNo, setugoFont, 3000, fmt)
 
                     bx = pt(1) + 100
@@ -150,13 +150,13 @@ Partial Public Class maincad
 
                     setugoFont = New System.Drawing.Font(Globals.Words.FontName(), fontSize, FontStyle.Regular)
 
-                    If Globals.Cad.KanaHyojiCHK = 2 Then
+                    If ma.mh.KanaHyojiCHK = 2 Then
 
-                        If Globals.Cad.Kaisu = 1 Then
-                            SetugoNo = Format(Globals.Cad.SetugoKekka1(jj + 2, ii + 2), Globals.Words.KekkaFormat())
+                        If ma.mh.Kaisu = 1 Then
+                            SetugoNo = Format(ma.mh.SetugoKekka1(jj + 2, ii + 2), Globals.Words.KekkaFormat())
 
-                        ElseIf Globals.Cad.Kaisu = 2 Then
-                            SetugoNo = Format(Globals.Cad.SetugoKekka2(jj + 2, ii + 2), Globals.Words.KekkaFormat())
+                        ElseIf ma.mh.Kaisu = 2 Then
+                            SetugoNo = Format(ma.mh.SetugoKekka2(jj + 2, ii + 2), Globals.Words.KekkaFormat())
 
                         End If
 
@@ -169,8 +169,8 @@ Partial Public Class maincad
                         End If
 
                         iny.ScaleTransform(1, -1)
-                        pt(1) = Int(Val(Globals.Cad.Hyo3Kekka1(jj + 2, 0))) '座標数値化①
-                        pt(2) = Int(Val(Globals.Cad.Hyo3Kekka1(0, ii + 2))) '座標数値化②
+                        pt(1) = Int(Val(ma.mh.Hyo3Kekka1(jj + 2, 0))) '座標数値化①
+                        pt(2) = Int(Val(ma.mh.Hyo3Kekka1(0, ii + 2))) '座標数値化②
 
                         SS = iny.MeasureString(SetugoNo, setugoFont, 3000, fmt)
 
@@ -189,7 +189,7 @@ TARGETB:
                     mBrush = New SolidBrush(ColorTranslator.FromOle(RGB(128, 128, 128)))
 
 
-                    If Globals.Cad.Kaisu = 1 Then
+                    If ma.mh.Kaisu = 1 Then
 
 
                         ' The first enabled band that matches wins, and an empty branch means
@@ -197,29 +197,29 @@ TARGETB:
                         ' upper bound, so 4.7 falls in band 3, not band 4. Band 5 tests only the
                         ' two result arrays. Val of empty or non-numeric text gives 0, which
                         ' matches no band.
-                        If Globals.Cad.HDhyojiChk(5) = 1 And (Val(Globals.Cad.SetugoKekka1(jj + 2, ii + 2)) > 5.6 Or Val(Globals.Cad.SetugoKekka2(jj + 2, ii + 2)) > 5.6) Then
-                        ElseIf Globals.Cad.HDhyojiChk(4) = 1 And ((Val(Globals.Cad.SetugoKekka1(jj + 2, ii + 2)) > 4.7 And Val(Globals.Cad.SetugoKekka1(jj + 2, ii + 2)) <= 5.6) Or
-                                (Val(Globals.Cad.SetugoKekka2(jj + 2, ii + 2)) > 4.7 And Val(Globals.Cad.SetugoKekka2(jj + 2, ii + 2)) <= 5.6) Or
-                                (Val(Globals.Cad.NchiNyuroku1(jj + 1, ii + 1)) > 4.7 And Val(Globals.Cad.NchiNyuroku1(jj + 1, ii + 1)) <= 5.6) Or
-                                (Val(Globals.Cad.NchiNyuroku2(jj + 1, ii + 1)) > 4.7 And Val(Globals.Cad.NchiNyuroku2(jj + 1, ii + 1)) <= 5.6)) Then
-                        ElseIf Globals.Cad.HDhyojiChk(3) = 1 And ((Val(Globals.Cad.SetugoKekka1(jj + 2, ii + 2)) > 3.7 And Val(Globals.Cad.SetugoKekka1(jj + 2, ii + 2)) <= 4.7) Or
-                                (Val(Globals.Cad.SetugoKekka2(jj + 2, ii + 2)) > 3.7 And Val(Globals.Cad.SetugoKekka2(jj + 2, ii + 2)) <= 4.7) Or
-                                (Val(Globals.Cad.NchiNyuroku1(jj + 1, ii + 1)) > 3.7 And Val(Globals.Cad.NchiNyuroku1(jj + 1, ii + 1)) <= 4.7) Or
-                                (Val(Globals.Cad.NchiNyuroku2(jj + 1, ii + 1)) > 3.7 And Val(Globals.Cad.NchiNyuroku2(jj + 1, ii + 1)) <= 4.7)) Then
+                        If ma.mh.HDhyojiChk(5) = 1 And (Val(ma.mh.SetugoKekka1(jj + 2, ii + 2)) > 5.6 Or Val(ma.mh.SetugoKekka2(jj + 2, ii + 2)) > 5.6) Then
+                        ElseIf ma.mh.HDhyojiChk(4) = 1 And ((Val(ma.mh.SetugoKekka1(jj + 2, ii + 2)) > 4.7 And Val(ma.mh.SetugoKekka1(jj + 2, ii + 2)) <= 5.6) Or
+                                (Val(ma.mh.SetugoKekka2(jj + 2, ii + 2)) > 4.7 And Val(ma.mh.SetugoKekka2(jj + 2, ii + 2)) <= 5.6) Or
+                                (Val(ma.mh.NchiNyuroku1(jj + 1, ii + 1)) > 4.7 And Val(ma.mh.NchiNyuroku1(jj + 1, ii + 1)) <= 5.6) Or
+                                (Val(ma.mh.NchiNyuroku2(jj + 1, ii + 1)) > 4.7 And Val(ma.mh.NchiNyuroku2(jj + 1, ii + 1)) <= 5.6)) Then
+                        ElseIf ma.mh.HDhyojiChk(3) = 1 And ((Val(ma.mh.SetugoKekka1(jj + 2, ii + 2)) > 3.7 And Val(ma.mh.SetugoKekka1(jj + 2, ii + 2)) <= 4.7) Or
+                                (Val(ma.mh.SetugoKekka2(jj + 2, ii + 2)) > 3.7 And Val(ma.mh.SetugoKekka2(jj + 2, ii + 2)) <= 4.7) Or
+                                (Val(ma.mh.NchiNyuroku1(jj + 1, ii + 1)) > 3.7 And Val(ma.mh.NchiNyuroku1(jj + 1, ii + 1)) <= 4.7) Or
+                                (Val(ma.mh.NchiNyuroku2(jj + 1, ii + 1)) > 3.7 And Val(ma.mh.NchiNyuroku2(jj + 1, ii + 1)) <= 4.7)) Then
 
-                        ElseIf Globals.Cad.HDhyojiChk(2) = 1 And ((Val(Globals.Cad.SetugoKekka1(jj + 2, ii + 2)) > 2.8 And Val(Globals.Cad.SetugoKekka1(jj + 2, ii + 2)) <= 3.7) Or
-                                (Val(Globals.Cad.SetugoKekka2(jj + 2, ii + 2)) > 2.8 And Val(Globals.Cad.SetugoKekka2(jj + 2, ii + 2)) <= 3.7) Or
-                                (Val(Globals.Cad.NchiNyuroku1(jj + 1, ii + 1)) > 2.8 And Val(Globals.Cad.NchiNyuroku1(jj + 1, ii + 1)) <= 3.7) Or
-                                (Val(Globals.Cad.NchiNyuroku2(jj + 1, ii + 1)) > 2.8 And Val(Globals.Cad.NchiNyuroku2(jj + 1, ii + 1)) <= 3.7)) Then
-                        ElseIf Globals.Cad.HDhyojiChk(1) = 1 And ((Val(Globals.Cad.SetugoKekka1(jj + 2, ii + 2)) > 1.8 And Val(Globals.Cad.SetugoKekka1(jj + 2, ii + 2)) <= 2.8) Or
-                                (Val(Globals.Cad.SetugoKekka2(jj + 2, ii + 2)) > 1.8 And Val(Globals.Cad.SetugoKekka2(jj + 2, ii + 2)) <= 2.8) Or
-                                (Val(Globals.Cad.NchiNyuroku1(jj + 1, ii + 1)) > 1.8 And Val(Globals.Cad.NchiNyuroku1(jj + 1, ii + 1)) <= 2.8) Or
-                                (Val(Globals.Cad.NchiNyuroku2(jj + 1, ii + 1)) > 1.8 And Val(Globals.Cad.NchiNyuroku2(jj + 1, ii + 1)) <= 2.8)) Then
+                        ElseIf ma.mh.HDhyojiChk(2) = 1 And ((Val(ma.mh.SetugoKekka1(jj + 2, ii + 2)) > 2.8 And Val(ma.mh.SetugoKekka1(jj + 2, ii + 2)) <= 3.7) Or
+                                (Val(ma.mh.SetugoKekka2(jj + 2, ii + 2)) > 2.8 And Val(ma.mh.SetugoKekka2(jj + 2, ii + 2)) <= 3.7) Or
+                                (Val(ma.mh.NchiNyuroku1(jj + 1, ii + 1)) > 2.8 And Val(ma.mh.NchiNyuroku1(jj + 1, ii + 1)) <= 3.7) Or
+                                (Val(ma.mh.NchiNyuroku2(jj + 1, ii + 1)) > 2.8 And Val(ma.mh.NchiNyuroku2(jj + 1, ii + 1)) <= 3.7)) Then
+                        ElseIf ma.mh.HDhyojiChk(1) = 1 And ((Val(ma.mh.SetugoKekka1(jj + 2, ii + 2)) > 1.8 And Val(ma.mh.SetugoKekka1(jj + 2, ii + 2)) <= 2.8) Or
+                                (Val(ma.mh.SetugoKekka2(jj + 2, ii + 2)) > 1.8 And Val(ma.mh.SetugoKekka2(jj + 2, ii + 2)) <= 2.8) Or
+                                (Val(ma.mh.NchiNyuroku1(jj + 1, ii + 1)) > 1.8 And Val(ma.mh.NchiNyuroku1(jj + 1, ii + 1)) <= 2.8) Or
+                                (Val(ma.mh.NchiNyuroku2(jj + 1, ii + 1)) > 1.8 And Val(ma.mh.NchiNyuroku2(jj + 1, ii + 1)) <= 2.8)) Then
 
-                        ElseIf Globals.Cad.HDhyojiChk(0) = 1 And ((Val(Globals.Cad.SetugoKekka1(jj + 2, ii + 2)) > 1.6 And Val(Globals.Cad.SetugoKekka1(jj + 2, ii + 2)) <= 1.8) Or
-                                (Val(Globals.Cad.SetugoKekka2(jj + 2, ii + 2)) > 1.6 And Val(Globals.Cad.SetugoKekka2(jj + 2, ii + 2)) <= 1.8) Or
-                                (Val(Globals.Cad.NchiNyuroku1(jj + 1, ii + 1)) > 1.6 And Val(Globals.Cad.NchiNyuroku1(jj + 1, ii + 1)) <= 1.8) Or
-                                (Val(Globals.Cad.NchiNyuroku2(jj + 1, ii + 1)) > 1.6 And Val(Globals.Cad.NchiNyuroku2(jj + 1, ii + 1)) <= 1.8)) Then
+                        ElseIf ma.mh.HDhyojiChk(0) = 1 And ((Val(ma.mh.SetugoKekka1(jj + 2, ii + 2)) > 1.6 And Val(ma.mh.SetugoKekka1(jj + 2, ii + 2)) <= 1.8) Or
+                                (Val(ma.mh.SetugoKekka2(jj + 2, ii + 2)) > 1.6 And Val(ma.mh.SetugoKekka2(jj + 2, ii + 2)) <= 1.8) Or
+                                (Val(ma.mh.NchiNyuroku1(jj + 1, ii + 1)) > 1.6 And Val(ma.mh.NchiNyuroku1(jj + 1, ii + 1)) <= 1.8) Or
+                                (Val(ma.mh.NchiNyuroku2(jj + 1, ii + 1)) > 1.6 And Val(ma.mh.NchiNyuroku2(jj + 1, ii + 1)) <= 1.8)) Then
                         Else
                             Continue For
 
@@ -228,39 +228,39 @@ TARGETB:
 
                         ' An empty joint cell on storey 1 gets a red outline and a pink fill
                         ' instead of black and grey.
-                        If Globals.Cad.Hyo3Kekka1(jj + 2, ii + 2) = "" Then
+                        If ma.mh.Hyo3Kekka1(jj + 2, ii + 2) = "" Then
                             mPen2 = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
                             mBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 204, 255)))
 
                         End If
-                        pt(1) = Int(Val(Globals.Cad.Hyo3Kekka1(jj + 2, 0))) '座標数値化①
-                        pt(2) = Int(Val(Globals.Cad.Hyo3Kekka1(0, ii + 2))) '座標数値化②
+                        pt(1) = Int(Val(ma.mh.Hyo3Kekka1(jj + 2, 0))) '座標数値化①
+                        pt(2) = Int(Val(ma.mh.Hyo3Kekka1(0, ii + 2))) '座標数値化②
                         ' These circles are drawn after the flip is undone, so they use +pt(2) and
                         ' centre on the joint. For example, a joint at (1000, 2000) fills the
                         ' 340-unit square from (830, 1830).
                         iny.FillEllipse(mBrush, pt(1) - 170, pt(2) - 170, 170 * 2, 170 * 2)
                         iny.DrawEllipse(mPen2, pt(1) - 170, pt(2) - 170, 170 * 2, 170 * 2)
 
-                    ElseIf Globals.Cad.Kaisu = 2 Then
+                    ElseIf ma.mh.Kaisu = 2 Then
 
 
                         ' On storey 2 only the storey-2 arrays are tested, with the same band
                         ' bounds as storey 1.
-                        If Globals.Cad.HDhyojiChk(5) = 1 And (Val(Globals.Cad.SetugoKekka2(jj + 2, ii + 2)) > 5.6) Then
-                        ElseIf Globals.Cad.HDhyojiChk(4) = 1 And ((Val(Globals.Cad.SetugoKekka2(jj + 2, ii + 2)) > 4.7 And Val(Globals.Cad.SetugoKekka2(jj + 2, ii + 2)) <= 5.6) Or
-                                (Val(Globals.Cad.NchiNyuroku2(jj + 1, ii + 1)) > 4.7 And Val(Globals.Cad.NchiNyuroku2(jj + 1, ii + 1)) <= 5.6)) Then
-                        ElseIf Globals.Cad.HDhyojiChk(3) = 1 And ((Val(Globals.Cad.SetugoKekka2(jj + 2, ii + 2)) > 3.7 And Val(Globals.Cad.SetugoKekka2(jj + 2, ii + 2)) <= 4.7) Or (Val(Globals.Cad.NchiNyuroku2(jj + 1, ii + 1)) > 3.7 And Val(Globals.Cad.NchiNyuroku2(jj + 1, ii + 1)) <= 4.7)) Then
+                        If ma.mh.HDhyojiChk(5) = 1 And (Val(ma.mh.SetugoKekka2(jj + 2, ii + 2)) > 5.6) Then
+                        ElseIf ma.mh.HDhyojiChk(4) = 1 And ((Val(ma.mh.SetugoKekka2(jj + 2, ii + 2)) > 4.7 And Val(ma.mh.SetugoKekka2(jj + 2, ii + 2)) <= 5.6) Or
+                                (Val(ma.mh.NchiNyuroku2(jj + 1, ii + 1)) > 4.7 And Val(ma.mh.NchiNyuroku2(jj + 1, ii + 1)) <= 5.6)) Then
+                        ElseIf ma.mh.HDhyojiChk(3) = 1 And ((Val(ma.mh.SetugoKekka2(jj + 2, ii + 2)) > 3.7 And Val(ma.mh.SetugoKekka2(jj + 2, ii + 2)) <= 4.7) Or (Val(ma.mh.NchiNyuroku2(jj + 1, ii + 1)) > 3.7 And Val(ma.mh.NchiNyuroku2(jj + 1, ii + 1)) <= 4.7)) Then
 
-                        ElseIf Globals.Cad.HDhyojiChk(2) = 1 And ((Val(Globals.Cad.SetugoKekka2(jj + 2, ii + 2)) > 2.8 And Val(Globals.Cad.SetugoKekka2(jj + 2, ii + 2)) <= 3.7) Or (Val(Globals.Cad.NchiNyuroku2(jj + 1, ii + 1)) > 2.8 And Val(Globals.Cad.NchiNyuroku2(jj + 1, ii + 1)) <= 3.7)) Then
-                        ElseIf Globals.Cad.HDhyojiChk(1) = 1 And ((Val(Globals.Cad.SetugoKekka2(jj + 2, ii + 2)) > 1.8 And Val(Globals.Cad.SetugoKekka2(jj + 2, ii + 2)) <= 2.8) Or (Val(Globals.Cad.NchiNyuroku2(jj + 1, ii + 1)) > 1.8 And Val(Globals.Cad.NchiNyuroku2(jj + 1, ii + 1)) <= 2.8)) Then
-                        ElseIf Globals.Cad.HDhyojiChk(0) = 1 And ((Val(Globals.Cad.SetugoKekka2(jj + 2, ii + 2)) > 1.6 And Val(Globals.Cad.SetugoKekka2(jj + 2, ii + 2)) <= 1.8) Or (Val(Globals.Cad.NchiNyuroku2(jj + 1, ii + 1)) > 1.6 And Val(Globals.Cad.NchiNyuroku2(jj + 1, ii + 1)) <= 1.8)) Then
+                        ElseIf ma.mh.HDhyojiChk(2) = 1 And ((Val(ma.mh.SetugoKekka2(jj + 2, ii + 2)) > 2.8 And Val(ma.mh.SetugoKekka2(jj + 2, ii + 2)) <= 3.7) Or (Val(ma.mh.NchiNyuroku2(jj + 1, ii + 1)) > 2.8 And Val(ma.mh.NchiNyuroku2(jj + 1, ii + 1)) <= 3.7)) Then
+                        ElseIf ma.mh.HDhyojiChk(1) = 1 And ((Val(ma.mh.SetugoKekka2(jj + 2, ii + 2)) > 1.8 And Val(ma.mh.SetugoKekka2(jj + 2, ii + 2)) <= 2.8) Or (Val(ma.mh.NchiNyuroku2(jj + 1, ii + 1)) > 1.8 And Val(ma.mh.NchiNyuroku2(jj + 1, ii + 1)) <= 2.8)) Then
+                        ElseIf ma.mh.HDhyojiChk(0) = 1 And ((Val(ma.mh.SetugoKekka2(jj + 2, ii + 2)) > 1.6 And Val(ma.mh.SetugoKekka2(jj + 2, ii + 2)) <= 1.8) Or (Val(ma.mh.NchiNyuroku2(jj + 1, ii + 1)) > 1.6 And Val(ma.mh.NchiNyuroku2(jj + 1, ii + 1)) <= 1.8)) Then
                         Else
                             Continue For
 
                         End If
 
-                        pt(1) = Int(Val(Globals.Cad.Hyo3Kekka1(jj + 2, 0))) '座標数値化①
-                        pt(2) = Int(Val(Globals.Cad.Hyo3Kekka1(0, ii + 2))) '座標数値化②
+                        pt(1) = Int(Val(ma.mh.Hyo3Kekka1(jj + 2, 0))) '座標数値化①
+                        pt(2) = Int(Val(ma.mh.Hyo3Kekka1(0, ii + 2))) '座標数値化②
                         iny.FillEllipse(mBrush, pt(1) - 170, pt(2) - 170, 170 * 2, 170 * 2)
                         iny.DrawEllipse(mPen2, pt(1) - 170, pt(2) - 170, 170 * 2, 170 * 2)
 

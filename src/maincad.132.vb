@@ -15,7 +15,7 @@ Partial Public Class maincad
     ''' </summary>
     Private Sub tcu()
 
-        Dim aka_p As New Pen(Color.FromOle(RGB(51, 0, 204)))
+        Dim aka_p As New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
         Dim h_font As Font
         Dim h_size As Integer
         Dim myBrush As SolidBrush
@@ -200,7 +200,7 @@ Partial Public Class maincad
         h_size = 12 / scaleFactor
         h_font = New Font(kty(), h_size, FontStyle.Bold)   'テ゛ータ』表示のフォント
         drawFormat = New StringFormat
-        myBrush = New SolidBrush(Color.FromOle(RGB(0, 125, 0)))
+        myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(0, 125, 0)))
 
         ' k is the left edge of the visible board in drawing units. With iog 1000 and GentenX 0, k
         ' is -500.
@@ -280,13 +280,13 @@ Partial Public Class maincad
                     ' previous label, which starts as green.
                     If SinData(i, 7) = 9 Then  '見え掛かり
 
-                        myBrush = New SolidBrush(Color.FromOle(RGB(0, 125, 0)))
+                        myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(0, 125, 0)))
 
                     End If
 
                     If SinData(i, 7) = 2 Then  '掘り込み（テクスチャー）
 
-                        myBrush = New SolidBrush(Color.FromOle(RGB(255, 0, 0)))
+                        myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
 
                     End If
 
@@ -352,13 +352,13 @@ Partial Public Class maincad
 
                     If SinData(i, 7) = 9 Then  '見え掛かり
 
-                        myBrush = New SolidBrush(Color.FromOle(RGB(0, 125, 0)))
+                        myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(0, 125, 0)))
 
                     End If
 
                     If SinData(i, 7) = 2 Then  '掘り込み（テクスチャー）
 
-                        myBrush = New SolidBrush(Color.FromOle(RGB(255, 0, 0)))
+                        myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
 
                     End If
 

@@ -10,9 +10,9 @@ Partial Public Class maincad
 
         Dim d As Single = 0
         Dim s2 As Single = 0 '基礎含む
-        mhead.HozonCHK = True
+        ma.mh.HozonCHK = True
         If Check布基礎概算.Checked = False Then
-            If mhead.Kaidate = 0 Then
+            If ma.mh.Kaidate = 0 Then
                 '平屋の場合
                 '基礎以外の部材重量
                 d = Val(Text屋根採用重量1.Text) + Val(Text外壁採用重量1.Text) + Val(Text軒上壁面積12.Text) _
@@ -29,7 +29,7 @@ Partial Public Class maincad
                 d = Val(Textベタ基礎立上り重量計.Text) + Val(Text地耐力重量4.Text)
                 Text地耐力重量0.Text = Format(d, kfa)
                 s2 = Val(Textベタ基礎合計重量.Text) + Val(Text地耐力重量4.Text)
-            ElseIf mhead.Kaidate = 1 Then
+            ElseIf ma.mh.Kaidate = 1 Then
                 '二階建ての場合------
                 'First Floor-----
                 '基礎以外の部材重量
@@ -55,7 +55,7 @@ Partial Public Class maincad
         Else
             ' In the strip case the ground-storey floor weight is left out of the superstructure
             ' sums.
-            If mhead.Kaidate = 0 Then
+            If ma.mh.Kaidate = 0 Then
                 '平屋の場合
                 '基礎以外の部材重量
                 d = Val(Text屋根採用重量1.Text) + Val(Text外壁採用重量1.Text) + Val(Text軒上壁面積12.Text) _
@@ -67,7 +67,7 @@ Partial Public Class maincad
                 Text地耐力重量0.Text = Format(d, kfa)
                 Text地耐力重量0.Text = Val(Text布基礎合計重.Text)
                 s2 = Val(Text地耐力重量1.Text) + Val(Text地耐力重量0.Text)
-            ElseIf mhead.Kaidate = 1 Then
+            ElseIf ma.mh.Kaidate = 1 Then
                 '二階建ての場合------
                 'First Floor-----
                 '基礎以外の部材重量
@@ -127,8 +127,8 @@ Partial Public Class maincad
     ''' </summary>
     Private Sub tnk()
         Dim d, s2 As Single
-        mhead.HozonCHK = True
-        If mhead.Kaidate = 0 Then
+        ma.mh.HozonCHK = True
+        If ma.mh.Kaidate = 0 Then
             '平屋の場合
             '基礎以外の部材重量
             d = Val(Label簡Ｒ屋根重量.Text) + Val(Label簡Ｒ小屋長重量.Text) + Val(Label簡２壁重量.Text) + Val(Label簡２床長重量.Text) + Val(Text簡軒上壁面積12.Text)
@@ -140,7 +140,7 @@ Partial Public Class maincad
             Text簡地耐力重量0.Text = Format(d, kfa)
             s2 = Val(Text簡ベタ基礎合計重量.Text) + Val(Text簡地耐力重量4.Text)
 
-        ElseIf mhead.Kaidate = 1 Then
+        ElseIf ma.mh.Kaidate = 1 Then
             '二階建ての場合------
             'First Floor-----
             '基礎以外の部材重量
@@ -179,14 +179,14 @@ Partial Public Class maincad
     ByVal sender As Object, ByVal e As System.EventArgs) Handles Button地耐力床面積複写.Click
         Dim d As Single
         ' Only here does Kaidate 2 (three storeys) get handled.
-        If mhead.Kaidate = 0 Then
+        If ma.mh.Kaidate = 0 Then
             d = Val(Text床面積1.Text)
             Text地耐力床面1.Text = Format(d, kfa)
             If d = 0 Then
                 MessageBox.Show(oek, pn, MessageBoxButtons.OK, _
                 MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
             End If
-        ElseIf mhead.Kaidate = 1 Then
+        ElseIf ma.mh.Kaidate = 1 Then
             '２階建の場合
             d = Val(Text床面積1.Text)
             Text地耐力床面2.Text = Format(d, kfa)
@@ -200,7 +200,7 @@ Partial Public Class maincad
                 MessageBox.Show(oek, pn, MessageBoxButtons.OK, _
                 MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
             End If
-        ElseIf mhead.Kaidate = 2 Then
+        ElseIf ma.mh.Kaidate = 2 Then
             '３階建の場合
             d = Val(Text床面積1.Text)
             Text地耐力床面3.Text = Format(d, kfa)
@@ -227,7 +227,7 @@ Partial Public Class maincad
    ByVal sender As Object, ByVal e As System.EventArgs) Handles Button簡地耐力床面積複写.Click
         Dim d As Single
         ' The simplified upper-storey area is the only storey for a single-storey building.
-        If mhead.Kaidate = 0 Then
+        If ma.mh.Kaidate = 0 Then
             '平屋の場合
             d = Val(Text簡２床面積.Text)
             Text簡地耐力床面1.Text = Format(d, kfa)
@@ -235,7 +235,7 @@ Partial Public Class maincad
                 MessageBox.Show(oek, pn, MessageBoxButtons.OK, _
                 MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
             End If
-        ElseIf mhead.Kaidate = 1 Then
+        ElseIf ma.mh.Kaidate = 1 Then
             '２階建の場合
             d = Val(Text簡２床面積.Text)
             Text簡地耐力床面2.Text = Format(d, kfa)

@@ -5,14 +5,14 @@ Partial Public Class maincad
         Dim kai As Integer = 0
         Dim menseki As Double = 0
         ' Leaves every field unchanged when this selection is active.
-        If KenInp.TaiyoPsentakuNo = 4 Then
+        If ma.mh.TaiyoPsentakuNo = 4 Then
             MessageBox.Show(MSG(501), MSG(25), System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Information, System.Windows.Forms.MessageBoxDefaultButton.Button1)
             Exit Sub
         End If
         ' Any other Kaidate value leaves kai at 0, so index 0 of the stored areas is read.
-        If KenInp.Kaidate = 2 Then
+        If ma.mh.Kaidate = 2 Then
             kai = 2
-            If KenInp.重太陽Ｐ面積(kai) = 0 Then
+            If ma.mh.重太陽Ｐ面積(kai) = 0 Then
                 MessageBox.Show(MSG(502), MSG(25), System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Information)
                 Text太陽Ｐ面積2.Text = ""
                 Text太陽Ｐ重量2.Text = ""
@@ -25,9 +25,9 @@ Partial Public Class maincad
 
                 Exit Sub
             End If
-        ElseIf KenInp.Kaidate = 1 Then
+        ElseIf ma.mh.Kaidate = 1 Then
             kai = 1
-            If KenInp.重太陽Ｐ面積(kai) = 0 Then
+            If ma.mh.重太陽Ｐ面積(kai) = 0 Then
                 MessageBox.Show(MSG(503), MSG(25), System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Information)
                 Text太陽Ｐ面積2.Text = ""
                 Text太陽Ｐ重量2.Text = ""
@@ -42,7 +42,7 @@ Partial Public Class maincad
         End If
         ' The message is shown before the area is read and displayed.
         MessageBox.Show(MSG(504), MSG(25), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
-        menseki = KenInp.重太陽Ｐ面積(kai)
+        menseki = ma.mh.重太陽Ｐ面積(kai)
         ' Rounds up to two decimals unless the part beyond them is under 0.001, e.g. 12.341 gives
         ' 1234.1 + 0.9 = 1235.0, so 12.35, while 12.3405 gives 1234.95, so 12.34.
         menseki = Fix((menseki * 100) + 0.9) / 100
@@ -138,17 +138,17 @@ Partial Public Class maincad
         Dim mensekib As Double = 0
         ' Any segment matching these column values sends the calculation to the outline path at
         ' W1000. Otherwise the stored total is used.
-        For j = 1 To KenInp.KobetuMensekiCount
-            For i = 0 To KenInp.MensekiCount - 1
-                If KenInp.MensekiData(i, 0) = 4 And KenInp.MensekiData(i, 7) = 3 And KenInp.MensekiData(i, 8) = j Then GoTo W1000
+        For j = 1 To ma.mh.KobetuMensekiCount
+            For i = 0 To ma.mh.MensekiCount - 1
+                If ma.mh.MensekiData(i, 0) = 4 And ma.mh.MensekiData(i, 7) = 3 And ma.mh.MensekiData(i, 8) = j Then GoTo W1000
             Next
         Next j
-        If KenInp.重小屋裏面積(KenInp.Kaidate + 1) = 0 Then
+        If ma.mh.重小屋裏面積(ma.mh.Kaidate + 1) = 0 Then
             MessageBox.Show(MSG(505), MSG(25), System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Information)
             Text小屋裏面積1.Text = ""
         Else
             MessageBox.Show(MSG(506), MSG(25), System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Information)
-            mensekib = KenInp.重小屋裏面積(KenInp.Kaidate + 1)
+            mensekib = ma.mh.重小屋裏面積(ma.mh.Kaidate + 1)
             mensekib = Fix((mensekib * 100) + 0.9) / 100
             Text小屋裏面積1.Text = Format(mensekib, FMT)
         End If
@@ -192,50 +192,50 @@ Partial Public Class maincad
         Exit Sub
 W1000:
 
-        For j = 1 To KenInp.KobetuMensekiCount
+        For j = 1 To ma.mh.KobetuMensekiCount
             ' The vertex list and the per-group sum restart for each group j.
-            KenInp.TakakuCount = 1
+            ma.mh.TakakuCount = 1
             mensekia = 0
-            For i = 0 To KenInp.MensekiCount - 1
-                If KenInp.MensekiData(i, 0) = 4 And KenInp.MensekiData(i, 7) = 3 And KenInp.MensekiData(i, 8) = j Then
+            For i = 0 To ma.mh.MensekiCount - 1
+                If ma.mh.MensekiData(i, 0) = 4 And ma.mh.MensekiData(i, 7) = 3 And ma.mh.MensekiData(i, 8) = j Then
                     ' The first segment supplies both its start (columns 1, 2) and its end
                     ' (columns 4, 5). Later segments supply only their end, so segments must be
                     ' stored in drawing order, each starting where the previous one ended.
-                    If KenInp.TakakuCount = 1 Then
-                        KenInp.TakakuX(1) = KenInp.MensekiData(i, 1) '始点
-                        KenInp.TakakuY(1) = KenInp.MensekiData(i, 2)
-                        KenInp.TakakuX(2) = KenInp.MensekiData(i, 4)
-                        KenInp.TakakuY(2) = KenInp.MensekiData(i, 5)
-                        KenInp.TakakuCount = 3
+                    If ma.mh.TakakuCount = 1 Then
+                        ma.mh.TakakuX(1) = ma.mh.MensekiData(i, 1) '始点
+                        ma.mh.TakakuY(1) = ma.mh.MensekiData(i, 2)
+                        ma.mh.TakakuX(2) = ma.mh.MensekiData(i, 4)
+                        ma.mh.TakakuY(2) = ma.mh.MensekiData(i, 5)
+                        ma.mh.TakakuCount = 3
                     Else
-                        KenInp.TakakuX(KenInp.TakakuCount) = KenInp.MensekiData(i, 4)
-                        KenInp.TakakuY(KenInp.TakakuCount) = KenInp.MensekiData(i, 5)
-                        KenInp.TakakuCount = KenInp.TakakuCount + 1
+                        ma.mh.TakakuX(ma.mh.TakakuCount) = ma.mh.MensekiData(i, 4)
+                        ma.mh.TakakuY(ma.mh.TakakuCount) = ma.mh.MensekiData(i, 5)
+                        ma.mh.TakakuCount = ma.mh.TakakuCount + 1
                     End If
                 End If
             Next
             ' The count stays 1 when group j has no matching segment, so that group adds no area.
-            If KenInp.TakakuCount > 1 Then
+            If ma.mh.TakakuCount > 1 Then
                 ' If the last end point lies within SakuzuGosa of the start, it is snapped to the
                 ' start and dropped, so the closing vertex is not counted twice.
-                If KenInp.TakakuX(KenInp.TakakuCount - 1) >= KenInp.TakakuX(1) - KenInp.SakuzuGosa And KenInp.TakakuX(KenInp.TakakuCount - 1) <= KenInp.TakakuX(1) + KenInp.SakuzuGosa _
-                   And KenInp.TakakuY(KenInp.TakakuCount - 1) >= KenInp.TakakuY(1) - KenInp.SakuzuGosa And KenInp.TakakuY(KenInp.TakakuCount - 1) <= KenInp.TakakuY(1) + KenInp.SakuzuGosa Then
-                    KenInp.TakakuX(KenInp.TakakuCount - 1) = KenInp.TakakuX(1)
-                    KenInp.TakakuY(KenInp.TakakuCount - 1) = KenInp.TakakuY(1)
-                    KenInp.TakakuCount = KenInp.TakakuCount - 1
+                If ma.mh.TakakuX(ma.mh.TakakuCount - 1) >= ma.mh.TakakuX(1) - ma.mh.SakuzuGosa And ma.mh.TakakuX(ma.mh.TakakuCount - 1) <= ma.mh.TakakuX(1) + ma.mh.SakuzuGosa _
+                   And ma.mh.TakakuY(ma.mh.TakakuCount - 1) >= ma.mh.TakakuY(1) - ma.mh.SakuzuGosa And ma.mh.TakakuY(ma.mh.TakakuCount - 1) <= ma.mh.TakakuY(1) + ma.mh.SakuzuGosa Then
+                    ma.mh.TakakuX(ma.mh.TakakuCount - 1) = ma.mh.TakakuX(1)
+                    ma.mh.TakakuY(ma.mh.TakakuCount - 1) = ma.mh.TakakuY(1)
+                    ma.mh.TakakuCount = ma.mh.TakakuCount - 1
                 Else
-                    KenInp.TakakuX(KenInp.TakakuCount) = KenInp.TakakuX(1)  ' 始点
-                    KenInp.TakakuY(KenInp.TakakuCount) = KenInp.TakakuY(1)
+                    ma.mh.TakakuX(ma.mh.TakakuCount) = ma.mh.TakakuX(1)  ' 始点
+                    ma.mh.TakakuY(ma.mh.TakakuCount) = ma.mh.TakakuY(1)
                 End If
                 ' Shoelace form that sums y(i) times (x(i+1) - x(i-1)), wrapping at both ends, so
                 ' vertex 1 pairs with the last vertex and the last vertex pairs with vertex 1.
-                For i = 1 To KenInp.TakakuCount - 1
+                For i = 1 To ma.mh.TakakuCount - 1
                     If i = 1 Then
-                        mensekia = (KenInp.TakakuX(i + 1) - KenInp.TakakuX(KenInp.TakakuCount - 1)) * KenInp.TakakuY(i)
-                    ElseIf i = KenInp.TakakuCount - 1 Then
-                        mensekia = mensekia + (KenInp.TakakuX(1) - KenInp.TakakuX(i - 1)) * KenInp.TakakuY(i)
+                        mensekia = (ma.mh.TakakuX(i + 1) - ma.mh.TakakuX(ma.mh.TakakuCount - 1)) * ma.mh.TakakuY(i)
+                    ElseIf i = ma.mh.TakakuCount - 1 Then
+                        mensekia = mensekia + (ma.mh.TakakuX(1) - ma.mh.TakakuX(i - 1)) * ma.mh.TakakuY(i)
                     Else
-                        mensekia = mensekia + (KenInp.TakakuX(i + 1) - KenInp.TakakuX(i - 1)) * KenInp.TakakuY(i)
+                        mensekia = mensekia + (ma.mh.TakakuX(i + 1) - ma.mh.TakakuX(i - 1)) * ma.mh.TakakuY(i)
                     End If
                 Next
                 ' Abs makes the result the same whether the outline was drawn clockwise or

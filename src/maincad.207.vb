@@ -165,34 +165,34 @@ Partial Public Class maincad
         Dim i4 As Integer = 0
         ' Only rows whose column 0 is 1 are summed. Column 6 picks the bucket: 1 single-storey, 2
         ' two-storey, anything else the third total.
-        For i4 = 0 To MainWindow.mh.KabetyoCount - 1
-            If MainWindow.mh.KabetyoData(i4, 0) = 1 Then
-                If Val(MainWindow.mh.KabetyoData(i4, 6)) = 1 Then
+        For i4 = 0 To ma.mh.KabetyoCount - 1
+            If ma.mh.KabetyoData(i4, 0) = 1 Then
+                If Val(ma.mh.KabetyoData(i4, 6)) = 1 Then
                     ' Columns 1 and 2 are the start point and columns 4 and 5 the end point. Equal
                     ' coordinates on one axis give a straight difference; otherwise the diagonal
                     ' length is used.
-                    If MainWindow.mh.KabetyoData(i4, 2) = MainWindow.mh.KabetyoData(i4, 5) Then
-                        temp += Math.Abs(MainWindow.mh.KabetyoData(i4, 1) - MainWindow.mh.KabetyoData(i4, 4))
-                    ElseIf MainWindow.mh.KabetyoData(i4, 1) = MainWindow.mh.KabetyoData(i4, 4) Then
-                        temp += Math.Abs(MainWindow.mh.KabetyoData(i4, 2) - MainWindow.mh.KabetyoData(i4, 5))
+                    If ma.mh.KabetyoData(i4, 2) = ma.mh.KabetyoData(i4, 5) Then
+                        temp += Math.Abs(ma.mh.KabetyoData(i4, 1) - ma.mh.KabetyoData(i4, 4))
+                    ElseIf ma.mh.KabetyoData(i4, 1) = ma.mh.KabetyoData(i4, 4) Then
+                        temp += Math.Abs(ma.mh.KabetyoData(i4, 2) - ma.mh.KabetyoData(i4, 5))
                     Else
-                        temp += Math.Sqrt(Math.Abs(MainWindow.mh.KabetyoData(i4, 1) - MainWindow.mh.KabetyoData(i4, 4)) ^ 2 + Math.Abs(MainWindow.mh.KabetyoData(i4, 2) - MainWindow.mh.KabetyoData(i4, 5)) ^ 2)
+                        temp += Math.Sqrt(Math.Abs(ma.mh.KabetyoData(i4, 1) - ma.mh.KabetyoData(i4, 4)) ^ 2 + Math.Abs(ma.mh.KabetyoData(i4, 2) - ma.mh.KabetyoData(i4, 5)) ^ 2)
                     End If
-                ElseIf Val(MainWindow.mh.KabetyoData(i4, 6)) = 2 Then
-                    If MainWindow.mh.KabetyoData(i4, 2) = MainWindow.mh.KabetyoData(i4, 5) Then
-                        temp2 += Math.Abs(MainWindow.mh.KabetyoData(i4, 1) - MainWindow.mh.KabetyoData(i4, 4))
-                    ElseIf MainWindow.mh.KabetyoData(i4, 1) = MainWindow.mh.KabetyoData(i4, 4) Then
-                        temp2 += Math.Abs(MainWindow.mh.KabetyoData(i4, 2) - MainWindow.mh.KabetyoData(i4, 5))
+                ElseIf Val(ma.mh.KabetyoData(i4, 6)) = 2 Then
+                    If ma.mh.KabetyoData(i4, 2) = ma.mh.KabetyoData(i4, 5) Then
+                        temp2 += Math.Abs(ma.mh.KabetyoData(i4, 1) - ma.mh.KabetyoData(i4, 4))
+                    ElseIf ma.mh.KabetyoData(i4, 1) = ma.mh.KabetyoData(i4, 4) Then
+                        temp2 += Math.Abs(ma.mh.KabetyoData(i4, 2) - ma.mh.KabetyoData(i4, 5))
                     Else
-                        temp2 += Math.Sqrt(Math.Abs(MainWindow.mh.KabetyoData(i4, 1) - MainWindow.mh.KabetyoData(i4, 4)) ^ 2 + Math.Abs(MainWindow.mh.KabetyoData(i4, 2) - MainWindow.mh.KabetyoData(i4, 5)) ^ 2)
+                        temp2 += Math.Sqrt(Math.Abs(ma.mh.KabetyoData(i4, 1) - ma.mh.KabetyoData(i4, 4)) ^ 2 + Math.Abs(ma.mh.KabetyoData(i4, 2) - ma.mh.KabetyoData(i4, 5)) ^ 2)
                     End If
                 Else
-                    If MainWindow.mh.KabetyoData(i4, 2) = MainWindow.mh.KabetyoData(i4, 5) Then
-                        temp3 += Math.Abs(MainWindow.mh.KabetyoData(i4, 1) - MainWindow.mh.KabetyoData(i4, 4))
-                    ElseIf MainWindow.mh.KabetyoData(i4, 1) = MainWindow.mh.KabetyoData(i4, 4) Then
-                        temp3 += Math.Abs(MainWindow.mh.KabetyoData(i4, 2) - MainWindow.mh.KabetyoData(i4, 5))
+                    If ma.mh.KabetyoData(i4, 2) = ma.mh.KabetyoData(i4, 5) Then
+                        temp3 += Math.Abs(ma.mh.KabetyoData(i4, 1) - ma.mh.KabetyoData(i4, 4))
+                    ElseIf ma.mh.KabetyoData(i4, 1) = ma.mh.KabetyoData(i4, 4) Then
+                        temp3 += Math.Abs(ma.mh.KabetyoData(i4, 2) - ma.mh.KabetyoData(i4, 5))
                     Else
-                        temp3 += Math.Sqrt(Math.Abs(MainWindow.mh.KabetyoData(i4, 1) - MainWindow.mh.KabetyoData(i4, 4)) ^ 2 + Math.Abs(MainWindow.mh.KabetyoData(i4, 2) - MainWindow.mh.KabetyoData(i4, 5)) ^ 2)
+                        temp3 += Math.Sqrt(Math.Abs(ma.mh.KabetyoData(i4, 1) - ma.mh.KabetyoData(i4, 4)) ^ 2 + Math.Abs(ma.mh.KabetyoData(i4, 2) - ma.mh.KabetyoData(i4, 5)) ^ 2)
                     End If
                 End If
             End If
@@ -272,11 +272,11 @@ Partial Public Class maincad
         Else
             FFNcopy = Val(Numeric部数.Text)
         End If
-        MainWindow.mh.Pinsatu = Trim(プリンター選択Combo.Text)
-        MainWindow.mh.Pinsatu2 = 給紙選択Combo.Text
+        ma.mh.Pinsatu = Trim(プリンター選択Combo.Text)
+        ma.mh.Pinsatu2 = 給紙選択Combo.Text
         Call ディレクトリ頭に()
 
-        If MainWindow.mh.Pinsatu = "" Then
+        If ma.mh.Pinsatu = "" Then
             MessageBox.Show(ml.obe, ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
@@ -286,7 +286,7 @@ Partial Public Class maincad
                 ' The match is by substring. When nothing matches, the loop leaves i1 equal to the
                 ' item count, and the check after the loop relies on that. An empty list also
                 ' fails, since i1 starts at 0.
-                If InStr(プリンター選択Combo.Items(i1).ToString, MainWindow.mh.Pinsatu) > 0 Then
+                If InStr(プリンター選択Combo.Items(i1).ToString, ma.mh.Pinsatu) > 0 Then
                     Exit For
                 End If
             Next
@@ -297,12 +297,12 @@ Partial Public Class maincad
             Exit Sub
         End If
 
-        If MainWindow.mh.Pinsatu2 <> "" Then
+        If ma.mh.Pinsatu2 <> "" Then
             If 給紙選択Combo.Items.Count > 0 Then
                 For i1 = 0 To 給紙選択Combo.Items.Count - 1
                     ' The tray found here selects the same index in 給紙SUBList, so both lists must
                     ' keep the same order.
-                    If InStr(給紙選択Combo.Items(i1).ToString, MainWindow.mh.Pinsatu2) > 0 Then
+                    If InStr(給紙選択Combo.Items(i1).ToString, ma.mh.Pinsatu2) > 0 Then
                         給紙SUBList.SelectedIndex = i1
                         Exit For
                     End If
@@ -318,7 +318,7 @@ Partial Public Class maincad
 
         ' The printer must be set before the paper sizes are read, since the list is refilled from
         ' that printer's sizes.
-        PrintDocument1.PrinterSettings.PrinterName = MainWindow.mh.Pinsatu
+        PrintDocument1.PrinterSettings.PrinterName = ma.mh.Pinsatu
 
         Dim siz As Printing.PaperSize
         用紙選択List.Items.Clear()
@@ -383,7 +383,7 @@ Partial Public Class maincad
             PrintDocument1.PrinterSettings.Duplex = Printing.Duplex.Default
         End If
 
-        If MainWindow.mh.Pinsatu2 <> "" Then
+        If ma.mh.Pinsatu2 <> "" Then
             PrintDocument1.DefaultPageSettings.PaperSource = 給紙SUBList.SelectedItem()
         End If
 
@@ -398,8 +398,8 @@ Partial Public Class maincad
         hajimeP = True
         ' The printer and tray are stored in settings slots 60 and 401 only after every check has
         ' passed.
-        MainWindow.mh.KankyoSettei(60) = Trim(プリンター選択Combo.Text)
-        MainWindow.mh.KankyoSettei(401) = 給紙選択Combo.Text
+        ma.mh.KankyoSettei(60) = Trim(プリンター選択Combo.Text)
+        ma.mh.KankyoSettei(401) = 給紙選択Combo.Text
         If Radio表示プレビュー.Checked = True Then
             ' Resets the preview to the first page in case an earlier run left it elsewhere.
             PrintPreviewDialog1.PrintPreviewControl.StartPage = 0

@@ -295,7 +295,7 @@ Partial Public Class maincad
         ' The flag is set before the window is shown, so it is already true when the window
         ' starts.
         ma.mh.KankyoChk = True
-        lz.md.Forms.kankyo.Show()
+        My.Forms.kankyo.Show()
     End Sub
 
 End Class

@@ -45,8 +45,8 @@ Partial Public Class maincad
             Call tiy() '火打ち検出---------------------------
             If imv = 0 Then
                 If mh.ZokuseiHensyuFormChk Then
-                    md.Forms.zokuseihensyu.Group水平構面.Enabled = False
-                    md.Forms.zokuseihensyu.Group火打梁.Enabled = False
+                    My.Forms.zokuseihensyu.Group水平構面.Enabled = False
+                    My.Forms.zokuseihensyu.Group火打梁.Enabled = False
                 End If
             End If
         ElseIf imv = 0 And mh.WorkSentakuSyile = 12 And mh.WorkStyle = 110 Then '2012/9/29

@@ -15,7 +15,7 @@ Partial Public Class zokuseihensyu
     Private Sub CheckBox1_CheckedChanged(ByVal aa As System.Object, ByVal ab As System.EventArgs) Handles CheckBox1.CheckedChanged
 
         ' In these two modes a checked group forces the X direction and locks out Y.
-        If (defo.WorkSentakuSyile = 1) Or (defo.WorkSentakuSyile = 9) Then '置き換えまたは壁可変グループ追加の時
+        If (ma.mh.WorkSentakuSyile = 1) Or (ma.mh.WorkSentakuSyile = 9) Then '置き換えまたは壁可変グループ追加の時
             If CheckBox1.Checked Then
                 RadioButtonＸ方向.Checked = True
                 RadioButtonＹ方向.Enabled = False
@@ -74,7 +74,7 @@ Partial Public Class zokuseihensyu
     Private Sub Combo部屋名_Click(ByVal aa As System.Object, ByVal ab As System.EventArgs) Handles Combo部屋名.Click
 
         ' When Kaidate is 0, these three names are refused and the box is cleared.
-        If (defo.Kaidate = 0) And (Combo部屋名.Text = menj.TENJ_H() Or Combo部屋名.Text = menj.TENJ_Y() Or Combo部屋名.Text = menj.DEFAULTS_kfz()) Then
+        If (ma.mh.Kaidate = 0) And (Combo部屋名.Text = menj.TENJ_H() Or Combo部屋名.Text = menj.TENJ_Y() Or Combo部屋名.Text = menj.DEFAULTS_kfz()) Then
             MessageBox.Show(menj.MSG_kga1, menj.TENJ_k, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Combo部屋名.Text = ""
         End If
@@ -101,13 +101,13 @@ Partial Public Class zokuseihensyu
 
         ' With no file, delete stops here, while add goes on with an empty list and creates the
         ' file.
-        If Dir(defo.KihonFolder & menj.KIHO_部屋) = "" Then
+        If Dir(ma.mh.KihonFolder & menj.KIHO_部屋) = "" Then
             If aa.Tag = 1 Then
                 Exit Sub
             End If
         Else
             FN = FreeFile()
-            FileOpen(FN, defo.KihonFolder & menj.KIHO_部屋, OpenMode.Input)
+            FileOpen(FN, ma.mh.KihonFolder & menj.KIHO_部屋, OpenMode.Input)
             Dim R As Integer = 0
             Do Until EOF(FN)
                 jzd(R) = LineInput(FN)
@@ -131,7 +131,7 @@ Partial Public Class zokuseihensyu
                 Exit Sub
             End If
 
-            fnn = Dir(defo.KihonFolder & menj.KIHO_部屋, FileAttribute.Normal)
+            fnn = Dir(ma.mh.KihonFolder & menj.KIHO_部屋, FileAttribute.Normal)
             If fnn <> "" Then
                 For i = 0 To 100
                     If jzd(i) = "" Then
@@ -158,11 +158,11 @@ Partial Public Class zokuseihensyu
 
             Combo部屋名.Items.Clear()
             ' The file is always rewritten in full from jzd, not appended to.
-            If Dir(defo.KihonFolder & menj.KIHO_部屋, FileAttribute.Normal) <> "" Then
-                File.Delete(defo.KihonFolder & menj.KIHO_部屋)
+            If Dir(ma.mh.KihonFolder & menj.KIHO_部屋, FileAttribute.Normal) <> "" Then
+                File.Delete(ma.mh.KihonFolder & menj.KIHO_部屋)
             End If
             FN = FreeFile()
-            FileOpen(FN, defo.KihonFolder & menj.KIHO_部屋, OpenMode.Output)
+            FileOpen(FN, ma.mh.KihonFolder & menj.KIHO_部屋, OpenMode.Output)
             If i1 = 0 Then
             Else
                 For i = 0 To i1 - 1
@@ -179,7 +179,7 @@ Partial Public Class zokuseihensyu
 
             My.Forms.maincad.List室名一覧.Items.Clear()
             FN = FreeFile()
-            FileOpen(FN, defo.KihonFolder & menj.KIHO_部屋, OpenMode.Input)
+            FileOpen(FN, ma.mh.KihonFolder & menj.KIHO_部屋, OpenMode.Input)
             ' The main list is rebuilt as a blank line, the file's names, TENJ_H, then another
             ' blank line. The delete branch keeps the same layout.
             My.Forms.maincad.List室名一覧.Items.Add("")
@@ -197,7 +197,7 @@ Partial Public Class zokuseihensyu
             If MessageBox.Show(menj.MSG_kga7, menj.TENJ_kt, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then
                 Exit Sub
             End If
-            fnn = Dir(defo.KihonFolder & menj.KIHO_部屋, FileAttribute.Normal)
+            fnn = Dir(ma.mh.KihonFolder & menj.KIHO_部屋, FileAttribute.Normal)
             If fnn <> "" Then
                 For i = 0 To 100
                     If Combo部屋名.Text = jzd(i) Then
@@ -214,11 +214,11 @@ Partial Public Class zokuseihensyu
             name1 = Combo部屋名.Text
 
             Combo部屋名.Items.Clear()
-            If Dir(defo.KihonFolder & menj.KIHO_部屋, FileAttribute.Normal) <> "" Then
-                File.Delete(defo.KihonFolder & menj.KIHO_部屋)
+            If Dir(ma.mh.KihonFolder & menj.KIHO_部屋, FileAttribute.Normal) <> "" Then
+                File.Delete(ma.mh.KihonFolder & menj.KIHO_部屋)
             End If
             FN = FreeFile()
-            FileOpen(FN, defo.KihonFolder & menj.KIHO_部屋, OpenMode.Output)
+            FileOpen(FN, ma.mh.KihonFolder & menj.KIHO_部屋, OpenMode.Output)
             ' Every entry equal to the name is dropped, duplicates included.
             For i = 0 To 100
                 If jzd(i) = "" Then
@@ -236,7 +236,7 @@ Partial Public Class zokuseihensyu
 
             My.Forms.maincad.List室名一覧.Items.Clear()
             FN = FreeFile()
-            FileOpen(FN, defo.KihonFolder & menj.KIHO_部屋, OpenMode.Input)
+            FileOpen(FN, ma.mh.KihonFolder & menj.KIHO_部屋, OpenMode.Input)
             My.Forms.maincad.List室名一覧.Items.Add("")
             Do Until EOF(FN)
                 My.Forms.maincad.List室名一覧.Items.Add(LineInput(FN))
@@ -248,7 +248,7 @@ Partial Public Class zokuseihensyu
             My.Forms.maincad.List室名一覧.Items.Add(menj.TENJ_H)
             My.Forms.maincad.List室名一覧.Items.Add("")
         ElseIf aa.Tag = 2 Then '２階の時
-            If defo.Kaidate = 0 Then 'まず１階かどうかをチェック
+            If ma.mh.Kaidate = 0 Then 'まず１階かどうかをチェック
                 MessageBox.Show(menj.MSG_kga16, menj.TENJ_k, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Combo部屋名.Text = ""
             Else
@@ -298,17 +298,17 @@ ERR_SUB:
         ElseIf aa.Tag = 1 Then
             ' Tags 1 to 3 store the current increments in defo.ZoGenChi, and tags 4 to 6 put them
             ' back in the boxes.
-            defo.ZoGenChi(0) = Val(TextＸ方向増減.Text)
+            ma.mh.ZoGenChi(0) = Val(TextＸ方向増減.Text)
         ElseIf aa.Tag = 2 Then
-            defo.ZoGenChi(1) = Val(TextＹ方向増減.Text)
+            ma.mh.ZoGenChi(1) = Val(TextＹ方向増減.Text)
         ElseIf aa.Tag = 3 Then
-            defo.ZoGenChi(2) = Val(Text斜め軸増減.Text)
+            ma.mh.ZoGenChi(2) = Val(Text斜め軸増減.Text)
         ElseIf aa.Tag = 4 Then
-            TextＸ方向増減.Text = Format(defo.ZoGenChi(0), menj.KEISY_DISP_ND)
+            TextＸ方向増減.Text = Format(ma.mh.ZoGenChi(0), menj.KEISY_DISP_ND)
         ElseIf aa.Tag = 5 Then
-            TextＹ方向増減.Text = Format(defo.ZoGenChi(1), menj.KEISY_DISP_ND)
+            TextＹ方向増減.Text = Format(ma.mh.ZoGenChi(1), menj.KEISY_DISP_ND)
         ElseIf aa.Tag = 6 Then
-            Text斜め軸増減.Text = Format(defo.ZoGenChi(2), menj.KEISY_DISP_ND)
+            Text斜め軸増減.Text = Format(ma.mh.ZoGenChi(2), menj.KEISY_DISP_ND)
         End If
     End Sub
 

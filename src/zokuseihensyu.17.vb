@@ -17,39 +17,39 @@ Partial Public Class zokuseihensyu
 		For aa = 0 To 19
 			' Val gives 0 for blank or non-numeric text, so such a row counts as absent and its
 			' button is disabled.
-			If Val(Common.Globals.KabeYoso(aa, 6)) > 0 Then
+			If Val(ma.mh.KabeYoso(aa, 6)) > 0 Then
 				' The second number in the tooltip is chosen in this order. Column 8 is used when
 				' TokusyuKabeNkeisanChk is set, column 8 exceeds 5 and column 9 is 0. Otherwise
 				' column 13 is used when column 9 is 1 and column 13 exceeds column 6. Otherwise
 				' column 6 itself is used. Example: column 6 "2.5", column 9 "1" and column 13 "3"
 				' give 3. VB And evaluates every operand here, with no short-circuit.
-				If Common.Globals.TokusyuKabeNkeisanChk And Val(Common.Globals.KabeYoso(aa, 8)) > 5 And Val(Common.Globals.KabeYoso(aa, 9)) = 0 Then
-					ab = CSng(Val(Common.Globals.KabeYoso(aa, 8)))
-				ElseIf Val(Common.Globals.KabeYoso(aa, 9)) = 1 And Val(Common.Globals.KabeYoso(aa, 6)) < Val(Common.Globals.KabeYoso(aa, 13)) Then
-					ab = CSng(Val(Common.Globals.KabeYoso(aa, 13)))
+				If ma.mh.TokusyuKabeNkeisanChk And Val(ma.mh.KabeYoso(aa, 8)) > 5 And Val(ma.mh.KabeYoso(aa, 9)) = 0 Then
+					ab = CSng(Val(ma.mh.KabeYoso(aa, 8)))
+				ElseIf Val(ma.mh.KabeYoso(aa, 9)) = 1 And Val(ma.mh.KabeYoso(aa, 6)) < Val(ma.mh.KabeYoso(aa, 13)) Then
+					ab = CSng(Val(ma.mh.KabeYoso(aa, 13)))
 				Else
-					ab = CSng(Val(Common.Globals.KabeYoso(aa, 6)))
+					ab = CSng(Val(ma.mh.KabeYoso(aa, 6)))
 				End If
 				' Column 6 is always the first number shown, even when the second one came from
 				' column 8 or 13.
-				ac = Common.Texts.特殊壁文字列1() & Format(Val(Common.Globals.KabeYoso(aa, 6)), Common.Texts.数値書式文字列()) & Common.Texts.特殊壁文字列2() & Format(ab, Common.Texts.数値書式文字列()) & Common.Texts.特殊壁文字列3()
+				ac = Common.Texts.特殊壁文字列1() & Format(Val(ma.mh.KabeYoso(aa, 6)), Common.Texts.数値書式文字列()) & Common.Texts.特殊壁文字列2() & Format(ab, Common.Texts.数値書式文字列()) & Common.Texts.特殊壁文字列3()
 				' Columns 0 to 2 are each appended after the 特殊壁文字列4 prefix. 特殊壁文字列3 goes between
 				' them only when a later column is non-empty, so no separator trails. Example:
 				' with columns 0 and 2 set and column 1 blank, exactly one separator is added.
-				If Common.Globals.KabeYoso(aa, 0) <> "" Then
-					ac = ac & Common.Texts.特殊壁文字列4() & Common.Globals.KabeYoso(aa, 0)
-					If Common.Globals.KabeYoso(aa, 1) <> "" Or Common.Globals.KabeYoso(aa, 2) <> "" Then
+				If ma.mh.KabeYoso(aa, 0) <> "" Then
+					ac = ac & Common.Texts.特殊壁文字列4() & ma.mh.KabeYoso(aa, 0)
+					If ma.mh.KabeYoso(aa, 1) <> "" Or ma.mh.KabeYoso(aa, 2) <> "" Then
 						ac = ac & Common.Texts.特殊壁文字列3()
 					End If
 				End If
-				If Common.Globals.KabeYoso(aa, 1) <> "" Then
-					ac = ac & Common.Texts.特殊壁文字列4() & Common.Globals.KabeYoso(aa, 1)
-					If Common.Globals.KabeYoso(aa, 2) <> "" Then
+				If ma.mh.KabeYoso(aa, 1) <> "" Then
+					ac = ac & Common.Texts.特殊壁文字列4() & ma.mh.KabeYoso(aa, 1)
+					If ma.mh.KabeYoso(aa, 2) <> "" Then
 						ac = ac & Common.Texts.特殊壁文字列3()
 					End If
 				End If
-				If Common.Globals.KabeYoso(aa, 2) <> "" Then
-					ac = ac & Common.Texts.特殊壁文字列4() & Common.Globals.KabeYoso(aa, 2)
+				If ma.mh.KabeYoso(aa, 2) <> "" Then
+					ac = ac & Common.Texts.特殊壁文字列4() & ma.mh.KabeYoso(aa, 2)
 				End If
 				Select Case aa
 					Case 0
@@ -227,7 +227,7 @@ Partial Public Class zokuseihensyu
 			' Wherever TutinuriKABEChk is tested, the last item added is 仕様文字列02 when it is off,
 			' and 仕様文字列01 or 07 when it is on. Wherever Tekkin9Chk is tested, it picks 03 over 04,
 			' or 09 over 10.
-			If Common.Globals.TutinuriKABEChk Then
+			If ma.mh.TutinuriKABEChk Then
 				ListBox8.Items.Add(Common.Texts.仕様文字列01())
 			Else
 				ListBox8.Items.Add(Common.Texts.仕様文字列02())
@@ -238,7 +238,7 @@ Partial Public Class zokuseihensyu
 			' to eight at 3.5, 4.0 and 5.0. If the checked Radio壁仕様 has no branch for the current
 			' rating, only the rating line is listed.
 			If Radio壁仕様1.Checked Then
-				If Common.Globals.Tekkin9Chk Then
+				If ma.mh.Tekkin9Chk Then
 					ListBox8.Items.Add(Common.Texts.仕様文字列03())
 				Else
 					ListBox8.Items.Add(Common.Texts.仕様文字列04())
@@ -253,15 +253,15 @@ Partial Public Class zokuseihensyu
 			ElseIf Radio壁仕様2.Checked Then
 				ListBox8.Items.Add(Common.Texts.仕様文字列05())
 			ElseIf Radio壁仕様3.Checked Then
-				If Common.Globals.TutinuriKABEChk Then
-					If Common.Globals.Tekkin9Chk Then
+				If ma.mh.TutinuriKABEChk Then
+					If ma.mh.Tekkin9Chk Then
 						ListBox8.Items.Add(Common.Texts.仕様文字列03())
 					Else
 						ListBox8.Items.Add(Common.Texts.仕様文字列04())
 					End If
 					ListBox8.Items.Add(Common.Texts.仕様文字列07())
 				Else
-					If Common.Globals.Tekkin9Chk Then
+					If ma.mh.Tekkin9Chk Then
 						ListBox8.Items.Add(Common.Texts.仕様文字列03())
 					Else
 						ListBox8.Items.Add(Common.Texts.仕様文字列04())
@@ -269,7 +269,7 @@ Partial Public Class zokuseihensyu
 					ListBox8.Items.Add(Common.Texts.仕様文字列02())
 				End If
 			ElseIf Radio壁仕様4.Checked Then
-				If Common.Globals.TutinuriKABEChk Then
+				If ma.mh.TutinuriKABEChk Then
 					ListBox8.Items.Add(Common.Texts.仕様文字列05())
 					ListBox8.Items.Add(Common.Texts.仕様文字列01())
 				Else
@@ -282,7 +282,7 @@ Partial Public Class zokuseihensyu
 			If Radio壁仕様1.Checked Then
 				ListBox8.Items.Add(Common.Texts.仕様文字列08())
 			ElseIf Radio壁仕様2.Checked Then
-				If Common.Globals.Tekkin9Chk Then
+				If ma.mh.Tekkin9Chk Then
 					ListBox8.Items.Add(Common.Texts.仕様文字列09())
 				Else
 					ListBox8.Items.Add(Common.Texts.仕様文字列10())
@@ -290,7 +290,7 @@ Partial Public Class zokuseihensyu
 			ElseIf Radio壁仕様3.Checked Then
 				ListBox8.Items.Add(Common.Texts.仕様文字列05())
 			ElseIf Radio壁仕様4.Checked Then
-				If Common.Globals.TutinuriKABEChk Then
+				If ma.mh.TutinuriKABEChk Then
 					ListBox8.Items.Add(Common.Texts.仕様文字列06())
 					ListBox8.Items.Add(Common.Texts.仕様文字列07())
 				Else
@@ -298,7 +298,7 @@ Partial Public Class zokuseihensyu
 					ListBox8.Items.Add(Common.Texts.仕様文字列02())
 				End If
 			ElseIf Radio壁仕様5.Checked Then
-				If Common.Globals.TutinuriKABEChk Then
+				If ma.mh.TutinuriKABEChk Then
 					ListBox8.Items.Add(Common.Texts.仕様文字列05())
 					ListBox8.Items.Add(Common.Texts.仕様文字列01())
 				Else
@@ -311,7 +311,7 @@ Partial Public Class zokuseihensyu
 			If Radio壁仕様1.Checked Then
 				ListBox8.Items.Add(Common.Texts.仕様文字列05())
 			ElseIf Radio壁仕様2.Checked Then
-				If Common.Globals.TutinuriKABEChk Then
+				If ma.mh.TutinuriKABEChk Then
 					ListBox8.Items.Add(Common.Texts.仕様文字列08())
 					ListBox8.Items.Add(Common.Texts.仕様文字列07())
 				Else
@@ -319,15 +319,15 @@ Partial Public Class zokuseihensyu
 					ListBox8.Items.Add(Common.Texts.仕様文字列02())
 				End If
 			ElseIf Radio壁仕様3.Checked Then
-				If Common.Globals.TutinuriKABEChk Then
-					If Common.Globals.Tekkin9Chk Then
+				If ma.mh.TutinuriKABEChk Then
+					If ma.mh.Tekkin9Chk Then
 						ListBox8.Items.Add(Common.Texts.仕様文字列09())
 					Else
 						ListBox8.Items.Add(Common.Texts.仕様文字列10())
 					End If
 					ListBox8.Items.Add(Common.Texts.仕様文字列07())
 				Else
-					If Common.Globals.Tekkin9Chk Then
+					If ma.mh.Tekkin9Chk Then
 						ListBox8.Items.Add(Common.Texts.仕様文字列09())
 					Else
 						ListBox8.Items.Add(Common.Texts.仕様文字列10())
@@ -335,7 +335,7 @@ Partial Public Class zokuseihensyu
 					ListBox8.Items.Add(Common.Texts.仕様文字列02())
 				End If
 			ElseIf Radio壁仕様4.Checked Then
-				If Common.Globals.TutinuriKABEChk Then
+				If ma.mh.TutinuriKABEChk Then
 					ListBox8.Items.Add(Common.Texts.仕様文字列05())
 					ListBox8.Items.Add(Common.Texts.仕様文字列01())
 				Else
@@ -355,7 +355,7 @@ Partial Public Class zokuseihensyu
 			ElseIf Radio壁仕様3.Checked Then
 				ListBox8.Items.Add(Common.Texts.仕様文字列05())
 			ElseIf Radio壁仕様4.Checked Then
-				If Common.Globals.TutinuriKABEChk Then
+				If ma.mh.TutinuriKABEChk Then
 					ListBox8.Items.Add(Common.Texts.仕様文字列05())
 					ListBox8.Items.Add(Common.Texts.仕様文字列01())
 				Else
@@ -366,7 +366,7 @@ Partial Public Class zokuseihensyu
 				ListBox8.Items.Add(Common.Texts.仕様文字列08())
 				ListBox8.Items.Add(Common.Texts.仕様文字列05())
 			ElseIf Radio壁仕様6.Checked Then
-				If Common.Globals.TutinuriKABEChk Then
+				If ma.mh.TutinuriKABEChk Then
 					ListBox8.Items.Add(Common.Texts.仕様文字列06())
 					ListBox8.Items.Add(Common.Texts.仕様文字列05())
 					ListBox8.Items.Add(Common.Texts.仕様文字列07())
@@ -382,7 +382,7 @@ Partial Public Class zokuseihensyu
 		ElseIf RadioButton壁35.Checked Then
 			ListBox8.Items.Add(Common.Texts.壁倍率文字列35())
 			If Radio壁仕様1.Checked Then
-				If Common.Globals.TutinuriKABEChk Then
+				If ma.mh.TutinuriKABEChk Then
 					ListBox8.Items.Add(Common.Texts.仕様文字列11())
 					ListBox8.Items.Add(Common.Texts.仕様文字列07())
 				Else
@@ -390,7 +390,7 @@ Partial Public Class zokuseihensyu
 					ListBox8.Items.Add(Common.Texts.仕様文字列02())
 				End If
 			ElseIf Radio壁仕様2.Checked Then
-				If Common.Globals.TutinuriKABEChk Then
+				If ma.mh.TutinuriKABEChk Then
 					ListBox8.Items.Add(Common.Texts.仕様文字列12())
 					ListBox8.Items.Add(Common.Texts.仕様文字列07())
 				Else
@@ -398,7 +398,7 @@ Partial Public Class zokuseihensyu
 					ListBox8.Items.Add(Common.Texts.仕様文字列02())
 				End If
 			ElseIf Radio壁仕様3.Checked Then
-				If Common.Globals.TutinuriKABEChk Then
+				If ma.mh.TutinuriKABEChk Then
 					ListBox8.Items.Add(Common.Texts.仕様文字列05())
 					ListBox8.Items.Add(Common.Texts.仕様文字列01())
 				Else
@@ -406,7 +406,7 @@ Partial Public Class zokuseihensyu
 					ListBox8.Items.Add(Common.Texts.仕様文字列02())
 				End If
 			ElseIf Radio壁仕様4.Checked Then
-				If Common.Globals.TutinuriKABEChk Then
+				If ma.mh.TutinuriKABEChk Then
 					ListBox8.Items.Add(Common.Texts.仕様文字列08())
 					ListBox8.Items.Add(Common.Texts.仕様文字列07())
 				Else
@@ -416,7 +416,7 @@ Partial Public Class zokuseihensyu
 					ListBox8.Items.Add(Common.Texts.仕様文字列02())
 				End If
 			ElseIf Radio壁仕様5.Checked Then
-				If Common.Globals.TutinuriKABEChk Then
+				If ma.mh.TutinuriKABEChk Then
 					ListBox8.Items.Add(Common.Texts.仕様文字列06())
 					ListBox8.Items.Add(Common.Texts.仕様文字列05())
 					ListBox8.Items.Add(Common.Texts.仕様文字列07())
@@ -429,7 +429,7 @@ Partial Public Class zokuseihensyu
 				ListBox8.Items.Add(Common.Texts.仕様文字列06())
 				ListBox8.Items.Add(Common.Texts.仕様文字列05())
 			ElseIf Radio壁仕様7.Checked Then
-				If Common.Globals.TutinuriKABEChk Then
+				If ma.mh.TutinuriKABEChk Then
 					ListBox8.Items.Add(Common.Texts.仕様文字列08())
 					ListBox8.Items.Add(Common.Texts.仕様文字列05())
 					ListBox8.Items.Add(Common.Texts.仕様文字列07())
@@ -448,7 +448,7 @@ Partial Public Class zokuseihensyu
 			ElseIf Radio壁仕様2.Checked Then
 				ListBox8.Items.Add(Common.Texts.仕様文字列05())
 			ElseIf Radio壁仕様3.Checked Then
-				If Common.Globals.TutinuriKABEChk Then
+				If ma.mh.TutinuriKABEChk Then
 					ListBox8.Items.Add(Common.Texts.仕様文字列05())
 					ListBox8.Items.Add(Common.Texts.仕様文字列01())
 				Else
@@ -462,7 +462,7 @@ Partial Public Class zokuseihensyu
 				ListBox8.Items.Add(Common.Texts.仕様文字列12())
 				ListBox8.Items.Add(Common.Texts.仕様文字列05())
 			ElseIf Radio壁仕様6.Checked Then
-				If Common.Globals.TutinuriKABEChk Then
+				If ma.mh.TutinuriKABEChk Then
 					ListBox8.Items.Add(Common.Texts.仕様文字列06())
 					ListBox8.Items.Add(Common.Texts.仕様文字列05())
 					ListBox8.Items.Add(Common.Texts.仕様文字列07())
@@ -475,7 +475,7 @@ Partial Public Class zokuseihensyu
 				ListBox8.Items.Add(Common.Texts.仕様文字列08())
 				ListBox8.Items.Add(Common.Texts.仕様文字列05())
 			ElseIf Radio壁仕様8.Checked Then
-				If Common.Globals.TutinuriKABEChk Then
+				If ma.mh.TutinuriKABEChk Then
 					ListBox8.Items.Add(Common.Texts.仕様文字列08())
 					ListBox8.Items.Add(Common.Texts.仕様文字列05())
 					ListBox8.Items.Add(Common.Texts.仕様文字列07())
@@ -488,7 +488,7 @@ Partial Public Class zokuseihensyu
 		ElseIf RadioButton壁45.Checked Then
 			ListBox8.Items.Add(Common.Texts.壁倍率文字列45())
 			If Radio壁仕様1.Checked Then
-				If Common.Globals.TutinuriKABEChk Then
+				If ma.mh.TutinuriKABEChk Then
 					ListBox8.Items.Add(Common.Texts.仕様文字列14())
 					ListBox8.Items.Add(Common.Texts.仕様文字列07())
 				Else
@@ -496,7 +496,7 @@ Partial Public Class zokuseihensyu
 					ListBox8.Items.Add(Common.Texts.仕様文字列02())
 				End If
 			ElseIf Radio壁仕様2.Checked Then
-				If Common.Globals.TutinuriKABEChk Then
+				If ma.mh.TutinuriKABEChk Then
 					ListBox8.Items.Add(Common.Texts.仕様文字列05())
 					ListBox8.Items.Add(Common.Texts.仕様文字列01())
 				Else
@@ -510,7 +510,7 @@ Partial Public Class zokuseihensyu
 				ListBox8.Items.Add(Common.Texts.仕様文字列12())
 				ListBox8.Items.Add(Common.Texts.仕様文字列05())
 			ElseIf Radio壁仕様5.Checked Then
-				If Common.Globals.TutinuriKABEChk Then
+				If ma.mh.TutinuriKABEChk Then
 					ListBox8.Items.Add(Common.Texts.仕様文字列06())
 					ListBox8.Items.Add(Common.Texts.仕様文字列05())
 					ListBox8.Items.Add(Common.Texts.仕様文字列07())
@@ -527,7 +527,7 @@ Partial Public Class zokuseihensyu
 			ElseIf Radio壁仕様2.Checked Then
 				ListBox8.Items.Add(Common.Texts.仕様文字列16())
 			ElseIf Radio壁仕様3.Checked Then
-				If Common.Globals.TutinuriKABEChk Then
+				If ma.mh.TutinuriKABEChk Then
 					ListBox8.Items.Add(Common.Texts.仕様文字列05())
 					ListBox8.Items.Add(Common.Texts.仕様文字列01())
 				Else
@@ -541,7 +541,7 @@ Partial Public Class zokuseihensyu
 				ListBox8.Items.Add(Common.Texts.仕様文字列12())
 				ListBox8.Items.Add(Common.Texts.仕様文字列05())
 			ElseIf Radio壁仕様6.Checked Then
-				If Common.Globals.TutinuriKABEChk Then
+				If ma.mh.TutinuriKABEChk Then
 					ListBox8.Items.Add(Common.Texts.仕様文字列08())
 					ListBox8.Items.Add(Common.Texts.仕様文字列05())
 					ListBox8.Items.Add(Common.Texts.仕様文字列07())

@@ -8,32 +8,32 @@ Partial Public Class zokuseihensyu
         ' When WorkStyle is 35, the menus are restored instead in the ElseIf jzk branch further
         ' down.
         If mh.WorkStyle <> 35 And jzk = True Then
-            md.Forms.maincad.ファイルToolStripMenuItem.Enabled = True
+            My.Forms.maincad.ファイルToolStripMenuItem.Enabled = True
             If mh.KOJIFOLDACount > 0 Then
-                md.Forms.maincad.読込履歴ToolStripMenuItem.Enabled = True
+                My.Forms.maincad.読込履歴ToolStripMenuItem.Enabled = True
             End If
-            md.Forms.maincad.編集ToolStripMenuItem.Enabled = True
-            md.Forms.maincad.通り芯編集ToolStripMenuItem.Enabled = True
-            md.Forms.maincad.表示ToolStripMenuItem.Enabled = True
-            md.Forms.maincad.印刷ToolStripMenuItem.Enabled = True
-            md.Forms.maincad.環境設定ToolStripMenuItem.Enabled = True
-            md.Forms.maincad.ヘルプToolStripMenuItem.Enabled = True
+            My.Forms.maincad.編集ToolStripMenuItem.Enabled = True
+            My.Forms.maincad.通り芯編集ToolStripMenuItem.Enabled = True
+            My.Forms.maincad.表示ToolStripMenuItem.Enabled = True
+            My.Forms.maincad.印刷ToolStripMenuItem.Enabled = True
+            My.Forms.maincad.環境設定ToolStripMenuItem.Enabled = True
+            My.Forms.maincad.ヘルプToolStripMenuItem.Enabled = True
             ' This lets pending window messages run after the menus are enabled and before the
             ' panels are.
             Application.DoEvents()
-            md.Forms.maincad.Panel入力状態.Enabled = True
-            md.Forms.maincad.GroupBox1.Enabled = True
-            md.Forms.maincad.GroupBox2.Enabled = True
-            md.Forms.maincad.ToolStrip1.Enabled = True
-            md.Forms.maincad.TabControl1.Enabled = True
-            md.Forms.maincad.Timer1.Enabled = False
+            My.Forms.maincad.Panel入力状態.Enabled = True
+            My.Forms.maincad.GroupBox1.Enabled = True
+            My.Forms.maincad.GroupBox2.Enabled = True
+            My.Forms.maincad.ToolStrip1.Enabled = True
+            My.Forms.maincad.TabControl1.Enabled = True
+            My.Forms.maincad.Timer1.Enabled = False
             mh.SentakuZumiChk = False
         End If
         ' With ZokuseiHensyuChk = 1, only the board and grid panel are re-enabled, and the
         ' per-mode cleanup and status text are skipped.
         If mh.ZokuseiHensyuChk = 1 Then
-            md.Forms.maincad.main_bord.Enabled = True
-            md.Forms.maincad.Panelグリッド分割.Enabled = True
+            My.Forms.maincad.main_bord.Enabled = True
+            My.Forms.maincad.Panelグリッド分割.Enabled = True
         Else
             If mh.WorkStyle <> 35 Then
                 If mh.WorkSentakuSyile = 1 Then
@@ -53,88 +53,88 @@ Partial Public Class zokuseihensyu
                         ' Answering No selects the environment-settings axis-name item and clears
                         ' the other two.
                         If MessageBox.Show(ml.kjk, ml.kjl, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.No Then
-                            md.Forms.maincad.環境設定内容ToolStripMenuItem.Checked = True
-                            md.Forms.maincad.任意軸名ToolStripMenuItem.Checked = False
-                            md.Forms.maincad.デフォルトToolStripMenuItem.Checked = False
+                            My.Forms.maincad.環境設定内容ToolStripMenuItem.Checked = True
+                            My.Forms.maincad.任意軸名ToolStripMenuItem.Checked = False
+                            My.Forms.maincad.デフォルトToolStripMenuItem.Checked = False
                         End If
                     End If
-                    md.Forms.maincad.Group原点.Enabled = True
-                    md.Forms.maincad.RadioButtonＸ方向.Checked = True
+                    My.Forms.maincad.Group原点.Enabled = True
+                    My.Forms.maincad.RadioButtonＸ方向.Checked = True
                 Else
                     kak()
                     kah()
                 End If
                 If mh.WorkStyle = 6 Then
                     If mh.WorkSentakuSyile = 1 Then
-                        md.Forms.maincad.ToolStripStatusLabel1.Text = ml.kjm
+                        My.Forms.maincad.ToolStripStatusLabel1.Text = ml.kjm
                     ElseIf mh.WorkSentakuSyile = 0 Then
-                        md.Forms.maincad.ToolStripStatusLabel1.Text = ml.kjn
+                        My.Forms.maincad.ToolStripStatusLabel1.Text = ml.kjn
                     ElseIf mh.WorkSentakuSyile = 6 Then
-                        md.Forms.maincad.ToolStripStatusLabel1.Text = ml.kjn
+                        My.Forms.maincad.ToolStripStatusLabel1.Text = ml.kjn
                     ElseIf mh.WorkSentakuSyile = 3 Then
                     ElseIf mh.WorkSentakuSyile = 4 Then
-                        md.Forms.maincad.ToolStripStatusLabel1.Text = ml.kjo
+                        My.Forms.maincad.ToolStripStatusLabel1.Text = ml.kjo
                     ElseIf mh.WorkSentakuSyile = 8 Then
-                        md.Forms.maincad.ToolStripStatusLabel1.Text = ml.kjp
-                        md.Forms.maincad.床区画床剛性表示ToolStripMenuItem.Checked = False
-                        md.Forms.maincad.RadioButton選択.Enabled = True
-                        md.Forms.maincad.RadioButtonエリア削除.Enabled = True
-                        md.Forms.maincad.RadioButton単線削除.Enabled = True
-                        md.Forms.maincad.RadioButton耐壁線.Enabled = True
-                        md.Forms.maincad.RadioButtonＸ方向.Enabled = True
-                        md.Forms.maincad.RadioButtonＹ方向.Enabled = True
-                        md.Forms.maincad.RadioButton三角編集.Enabled = True
+                        My.Forms.maincad.ToolStripStatusLabel1.Text = ml.kjp
+                        My.Forms.maincad.床区画床剛性表示ToolStripMenuItem.Checked = False
+                        My.Forms.maincad.RadioButton選択.Enabled = True
+                        My.Forms.maincad.RadioButtonエリア削除.Enabled = True
+                        My.Forms.maincad.RadioButton単線削除.Enabled = True
+                        My.Forms.maincad.RadioButton耐壁線.Enabled = True
+                        My.Forms.maincad.RadioButtonＸ方向.Enabled = True
+                        My.Forms.maincad.RadioButtonＹ方向.Enabled = True
+                        My.Forms.maincad.RadioButton三角編集.Enabled = True
                     ElseIf mh.WorkSentakuSyile = 9 Then
-                        md.Forms.maincad.ToolStripStatusLabel1.Text = ml.kjq
+                        My.Forms.maincad.ToolStripStatusLabel1.Text = ml.kjq
                     ElseIf mh.WorkSentakuSyile = 10 Then
-                        md.Forms.maincad.ToolStripStatusLabel1.Text = ml.kjn
+                        My.Forms.maincad.ToolStripStatusLabel1.Text = ml.kjn
                     ElseIf mh.WorkSentakuSyile = 11 Then
-                        md.Forms.maincad.ToolStripStatusLabel1.Text = ml.kjr
+                        My.Forms.maincad.ToolStripStatusLabel1.Text = ml.kjr
                     End If
                 End If
             ElseIf jzk = True Then
-                md.Forms.maincad.RadioButton選択.Checked = True
+                My.Forms.maincad.RadioButton選択.Checked = True
                 mh.drawFlag = False
                 If mh.WorkSentakuSyile = 1 Then
-                    md.Forms.maincad.ToolStripStatusLabel1.Text = ml.kjm
+                    My.Forms.maincad.ToolStripStatusLabel1.Text = ml.kjm
                 ElseIf mh.WorkSentakuSyile = 0 Then
-                    md.Forms.maincad.ToolStripStatusLabel1.Text = ml.kjn
+                    My.Forms.maincad.ToolStripStatusLabel1.Text = ml.kjn
                 ElseIf mh.WorkSentakuSyile = 6 Then
-                    md.Forms.maincad.ToolStripStatusLabel1.Text = ml.kjn
+                    My.Forms.maincad.ToolStripStatusLabel1.Text = ml.kjn
                 ElseIf mh.WorkSentakuSyile = 3 Then
                     ' In mode 3 the status text depends on both grade values and Kaidate.
                     If (mh.TaiSinTokyu > 1 Or mh.TaiHuTokyu > 1) And mh.Kaidate = 1 Then
-                        md.Forms.maincad.ToolStripStatusLabel1.Text = ml.kjs()
+                        My.Forms.maincad.ToolStripStatusLabel1.Text = ml.kjs()
                     Else
-                        md.Forms.maincad.ToolStripStatusLabel1.Text = ml.kjt()
+                        My.Forms.maincad.ToolStripStatusLabel1.Text = ml.kjt()
                     End If
                 ElseIf mh.WorkSentakuSyile = 4 Then
-                    md.Forms.maincad.ToolStripStatusLabel1.Text = ml.kjo
+                    My.Forms.maincad.ToolStripStatusLabel1.Text = ml.kjo
                 ElseIf mh.WorkSentakuSyile = 8 Then
-                    md.Forms.maincad.ToolStripStatusLabel1.Text = ml.kjp
-                    md.Forms.maincad.床区画床剛性表示ToolStripMenuItem.Checked = False
+                    My.Forms.maincad.ToolStripStatusLabel1.Text = ml.kjp
+                    My.Forms.maincad.床区画床剛性表示ToolStripMenuItem.Checked = False
                 ElseIf mh.WorkSentakuSyile = 9 Then
-                    md.Forms.maincad.ToolStripStatusLabel1.Text = ml.kjq
+                    My.Forms.maincad.ToolStripStatusLabel1.Text = ml.kjq
                 ElseIf mh.WorkSentakuSyile = 10 Then
-                    md.Forms.maincad.ToolStripStatusLabel1.Text = ml.kjn
+                    My.Forms.maincad.ToolStripStatusLabel1.Text = ml.kjn
                 ElseIf mh.WorkSentakuSyile = 11 Then
-                    md.Forms.maincad.ToolStripStatusLabel1.Text = ml.kjr
+                    My.Forms.maincad.ToolStripStatusLabel1.Text = ml.kjr
                 End If
-                md.Forms.maincad.ファイルToolStripMenuItem.Enabled = True
+                My.Forms.maincad.ファイルToolStripMenuItem.Enabled = True
                 If mh.KOJIFOLDACount > 0 Then
-                    md.Forms.maincad.読込履歴ToolStripMenuItem.Enabled = True
+                    My.Forms.maincad.読込履歴ToolStripMenuItem.Enabled = True
                 End If
-                md.Forms.maincad.編集ToolStripMenuItem.Enabled = True
-                md.Forms.maincad.通り芯編集ToolStripMenuItem.Enabled = True
-                md.Forms.maincad.表示ToolStripMenuItem.Enabled = True
-                md.Forms.maincad.印刷ToolStripMenuItem.Enabled = True
-                md.Forms.maincad.環境設定ToolStripMenuItem.Enabled = True
-                md.Forms.maincad.ヘルプToolStripMenuItem.Enabled = True
-                md.Forms.maincad.GroupBox1.Enabled = True
-                md.Forms.maincad.GroupBox2.Enabled = True
-                md.Forms.maincad.ToolStrip1.Enabled = True
-                md.Forms.maincad.TabControl1.Enabled = True
-                md.Forms.maincad.Timer1.Enabled = False
+                My.Forms.maincad.編集ToolStripMenuItem.Enabled = True
+                My.Forms.maincad.通り芯編集ToolStripMenuItem.Enabled = True
+                My.Forms.maincad.表示ToolStripMenuItem.Enabled = True
+                My.Forms.maincad.印刷ToolStripMenuItem.Enabled = True
+                My.Forms.maincad.環境設定ToolStripMenuItem.Enabled = True
+                My.Forms.maincad.ヘルプToolStripMenuItem.Enabled = True
+                My.Forms.maincad.GroupBox1.Enabled = True
+                My.Forms.maincad.GroupBox2.Enabled = True
+                My.Forms.maincad.ToolStrip1.Enabled = True
+                My.Forms.maincad.TabControl1.Enabled = True
+                My.Forms.maincad.Timer1.Enabled = False
                 mh.SentakuZumiChk = False
             End If
         End If
@@ -183,7 +183,7 @@ Partial Public Class zokuseihensyu
         End If
         ' The second attribute dialog is closed along with this one whenever it is open.
         If mh.ZokuseiHensyu1FormChk = True Then
-            md.Forms.zokuseihensyu1.Close()
+            My.Forms.zokuseihensyu1.Close()
         End If
         ' The selection counts and work-line values are reset on every close, whatever the mode.
         mh.YukaZokuSei = 0
@@ -198,12 +198,12 @@ Partial Public Class zokuseihensyu
         End If
         ' Timer2 is turned back on only when JidoHozonChk is set.
         If mh.JidoHozonChk = True Then
-            md.Forms.maincad.Timer2.Enabled = True
+            My.Forms.maincad.Timer2.Enabled = True
         Else
-            md.Forms.maincad.Timer2.Enabled = False
+            My.Forms.maincad.Timer2.Enabled = False
         End If
         ' The redraw comes last, after every flag above has been reset.
-        md.Forms.maincad.GamenSaihyoji()
+        My.Forms.maincad.GamenSaihyoji()
     End Sub
     Private Sub kaf()
         Dim angleRad As Object

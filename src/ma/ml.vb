@@ -395,6 +395,9 @@ Namespace Global.ma
         Public Function kjz() As String
             Return String.Empty
         End Function
+        Public Function kkd() As String
+            Return String.Empty
+        End Function
         Public Function kke() As String
             Return String.Empty
         End Function
@@ -902,10 +905,16 @@ Namespace Global.ma
         Public Function log() As String
             Return String.Empty
         End Function
+        Public Function loi() As String
+            Return String.Empty
+        End Function
         Public Function loj() As String
             Return String.Empty
         End Function
         Public Function lok() As String
+            Return String.Empty
+        End Function
+        Public Function loq() As String
             Return String.Empty
         End Function
         Public Function lot() As String
@@ -2580,6 +2589,9 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function mxn() As String
+            Return String.Empty
+        End Function
+        Public Function mxo() As String
             Return String.Empty
         End Function
         Public Function mxp() As String
@@ -6875,6 +6887,243 @@ Namespace Global.ma
         Public Function poe() As String
             Return String.Empty
         End Function
+        Public Function pof() As String
+            Return String.Empty
+        End Function
+        Public Function pog() As String
+            Return String.Empty
+        End Function
+        Public Function poh() As String
+            Return String.Empty
+        End Function
+        Public Function poi() As String
+            Return String.Empty
+        End Function
+        Public Function poj() As String
+            Return String.Empty
+        End Function
+        Public Function pok() As String
+            Return String.Empty
+        End Function
+        Public Function pol() As String
+            Return String.Empty
+        End Function
+        Public Function pom() As String
+            Return String.Empty
+        End Function
+        Public Function pon() As String
+            Return String.Empty
+        End Function
+        Public Function poo() As String
+            Return String.Empty
+        End Function
+        Public Function pop() As String
+            Return String.Empty
+        End Function
+        Public Function poq() As String
+            Return String.Empty
+        End Function
+        Public Function por() As String
+            Return String.Empty
+        End Function
+        Public Function pos() As String
+            Return String.Empty
+        End Function
+        Public Function pot() As String
+            Return String.Empty
+        End Function
+        Public Function pou() As String
+            Return String.Empty
+        End Function
+        Public Function pov() As String
+            Return String.Empty
+        End Function
+        Public Function pow() As String
+            Return String.Empty
+        End Function
+        Public Function pox() As String
+            Return String.Empty
+        End Function
+        Public Function poy() As String
+            Return String.Empty
+        End Function
+        Public Function poz() As String
+            Return String.Empty
+        End Function
+        Public Function ppa() As String
+            Return String.Empty
+        End Function
+        Public Function ppb() As String
+            Return String.Empty
+        End Function
+        Public Function ppc() As String
+            Return String.Empty
+        End Function
+        Public Function ppd() As String
+            Return String.Empty
+        End Function
+        Public Function ppe() As String
+            Return String.Empty
+        End Function
+        Public Function ppf() As String
+            Return String.Empty
+        End Function
+        Public Function ppg() As String
+            Return String.Empty
+        End Function
+        Public Function pph() As String
+            Return String.Empty
+        End Function
+        Public Function ppi() As String
+            Return String.Empty
+        End Function
+        Public Function ppj() As String
+            Return String.Empty
+        End Function
+        Public Function ppk() As String
+            Return String.Empty
+        End Function
+        Public Function ppl() As String
+            Return String.Empty
+        End Function
+        Public Function ppm() As String
+            Return String.Empty
+        End Function
+        Public Function ppn() As String
+            Return String.Empty
+        End Function
+        Public Function ppo() As String
+            Return String.Empty
+        End Function
+        Public Function ppp() As String
+            Return String.Empty
+        End Function
+        Public Function ppq() As String
+            Return String.Empty
+        End Function
+        Public Function ppr() As String
+            Return String.Empty
+        End Function
+        Public Function pps() As String
+            Return String.Empty
+        End Function
+        Public Function ppt() As String
+            Return String.Empty
+        End Function
+        Public Function ppu() As String
+            Return String.Empty
+        End Function
+        Public Function ppv() As String
+            Return String.Empty
+        End Function
+        Public Function ppw() As String
+            Return String.Empty
+        End Function
+        Public Function ppx() As String
+            Return String.Empty
+        End Function
+        Public Function ppy() As String
+            Return String.Empty
+        End Function
+        Public Function ppz() As String
+            Return String.Empty
+        End Function
+        Public Function pqa() As String
+            Return String.Empty
+        End Function
+        Public Function pqb() As String
+            Return String.Empty
+        End Function
+        Public Function pqc() As String
+            Return String.Empty
+        End Function
+        Public Function pqd() As String
+            Return String.Empty
+        End Function
+        Public Function pqe() As String
+            Return String.Empty
+        End Function
+        Public Function pqf() As String
+            Return String.Empty
+        End Function
+        Public Function pqg() As String
+            Return String.Empty
+        End Function
+        Public Function pqh() As String
+            Return String.Empty
+        End Function
+        Public Function pqi() As String
+            Return String.Empty
+        End Function
+        Public Function pqj() As String
+            Return String.Empty
+        End Function
+        Public Function pqk() As String
+            Return String.Empty
+        End Function
+        Public Function pql() As String
+            Return String.Empty
+        End Function
+        Public Function pqm() As String
+            Return String.Empty
+        End Function
+        Public Function pqn() As String
+            Return String.Empty
+        End Function
+        Public Function pqo() As String
+            Return String.Empty
+        End Function
+        Public Function pqp() As String
+            Return String.Empty
+        End Function
+        Public Function pqq() As String
+            Return String.Empty
+        End Function
+        Public Function pqr() As String
+            Return String.Empty
+        End Function
+        Public Function pqs() As String
+            Return String.Empty
+        End Function
+        Public Function pqt() As String
+            Return String.Empty
+        End Function
+        Public Function pqu() As String
+            Return String.Empty
+        End Function
+        Public Function pqv() As String
+            Return String.Empty
+        End Function
+        Public Function pqw() As String
+            Return String.Empty
+        End Function
+        Public Function pqx() As String
+            Return String.Empty
+        End Function
+        Public Function pqy() As String
+            Return String.Empty
+        End Function
+        Public Function pqz() As String
+            Return String.Empty
+        End Function
+        Public Function pra() As String
+            Return String.Empty
+        End Function
+        Public Function prb() As String
+            Return String.Empty
+        End Function
+        Public Function prc() As String
+            Return String.Empty
+        End Function
+        Public Function prd() As String
+            Return String.Empty
+        End Function
+        Public Function pre() As String
+            Return String.Empty
+        End Function
+        Public Function prf() As String
+            Return String.Empty
+        End Function
         Public Function prg() As String
             Return String.Empty
         End Function
@@ -7520,7 +7769,13 @@ Namespace Global.ma
         Public Function ªª() As String
             Return String.Empty
         End Function
+        Public Function ªµ() As String
+            Return String.Empty
+        End Function
         Public Function ªº() As String
+            Return String.Empty
+        End Function
+        Public Function ªΐ() As String
             Return String.Empty
         End Function
         Public Function ªά() As String
@@ -7533,6 +7788,9 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function ªΊ() As String
+            Return String.Empty
+        End Function
+        Public Function ªΰ() As String
             Return String.Empty
         End Function
         Public Function ªα() As String
@@ -7562,9 +7820,6 @@ Namespace Global.ma
         Public Function ªι() As String
             Return String.Empty
         End Function
-        Public Function ªΐ() As String
-            Return String.Empty
-        End Function
         Public Function ªκ() As String
             Return String.Empty
         End Function
@@ -7589,6 +7844,9 @@ Namespace Global.ma
         Public Function ªρ() As String
             Return String.Empty
         End Function
+        Public Function ªς() As String
+            Return String.Empty
+        End Function
         Public Function ªσ() As String
             Return String.Empty
         End Function
@@ -7596,9 +7854,6 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function ªυ() As String
-            Return String.Empty
-        End Function
-        Public Function ªΰ() As String
             Return String.Empty
         End Function
         Public Function ªΦ() As String
@@ -7727,7 +7982,7 @@ Namespace Global.ma
         Public Function ªђ() As String
             Return String.Empty
         End Function
-        Public Function ªЃ() As String
+        Public Function ªѓ() As String
             Return String.Empty
         End Function
         Public Function ªЄ() As String
@@ -7763,6 +8018,270 @@ Namespace Global.ma
         Public Function ªЏ() As String
             Return String.Empty
         End Function
+        Public Function µª() As String
+            Return String.Empty
+        End Function
+        Public Function µµ() As String
+            Return String.Empty
+        End Function
+        Public Function µº() As String
+            Return String.Empty
+        End Function
+        Public Function µά() As String
+            Return String.Empty
+        End Function
+        Public Function µέ() As String
+            Return String.Empty
+        End Function
+        Public Function µή() As String
+            Return String.Empty
+        End Function
+        Public Function µί() As String
+            Return String.Empty
+        End Function
+        Public Function µΰ() As String
+            Return String.Empty
+        End Function
+        Public Function µα() As String
+            Return String.Empty
+        End Function
+        Public Function µβ() As String
+            Return String.Empty
+        End Function
+        Public Function µγ() As String
+            Return String.Empty
+        End Function
+        Public Function µδ() As String
+            Return String.Empty
+        End Function
+        Public Function µε() As String
+            Return String.Empty
+        End Function
+        Public Function µζ() As String
+            Return String.Empty
+        End Function
+        Public Function µη() As String
+            Return String.Empty
+        End Function
+        Public Function µθ() As String
+            Return String.Empty
+        End Function
+        Public Function µι() As String
+            Return String.Empty
+        End Function
+        Public Function µΚ() As String
+            Return String.Empty
+        End Function
+        Public Function µΛ() As String
+            Return String.Empty
+        End Function
+        Public Function µΜ() As String
+            Return String.Empty
+        End Function
+        Public Function µΞ() As String
+            Return String.Empty
+        End Function
+        Public Function µΟ() As String
+            Return String.Empty
+        End Function
+        Public Function µΠ() As String
+            Return String.Empty
+        End Function
+        Public Function µΡ() As String
+            Return String.Empty
+        End Function
+        Public Function µΣ() As String
+            Return String.Empty
+        End Function
+        Public Function µΤ() As String
+            Return String.Empty
+        End Function
+        Public Function µΥ() As String
+            Return String.Empty
+        End Function
+        Public Function µΦ() As String
+            Return String.Empty
+        End Function
+        Public Function µΧ() As String
+            Return String.Empty
+        End Function
+        Public Function µΨ() As String
+            Return String.Empty
+        End Function
+        Public Function µω() As String
+            Return String.Empty
+        End Function
+        Public Function µΪ() As String
+            Return String.Empty
+        End Function
+        Public Function µϋ() As String
+            Return String.Empty
+        End Function
+        Public Function µό() As String
+            Return String.Empty
+        End Function
+        Public Function µύ() As String
+            Return String.Empty
+        End Function
+        Public Function µώ() As String
+            Return String.Empty
+        End Function
+        Public Function µА() As String
+            Return String.Empty
+        End Function
+        Public Function µБ() As String
+            Return String.Empty
+        End Function
+        Public Function µВ() As String
+            Return String.Empty
+        End Function
+        Public Function µГ() As String
+            Return String.Empty
+        End Function
+        Public Function µД() As String
+            Return String.Empty
+        End Function
+        Public Function µл() As String
+            Return String.Empty
+        End Function
+        Public Function µм() As String
+            Return String.Empty
+        End Function
+        Public Function µн() As String
+            Return String.Empty
+        End Function
+        Public Function µо() As String
+            Return String.Empty
+        End Function
+        Public Function µп() As String
+            Return String.Empty
+        End Function
+        Public Function µр() As String
+            Return String.Empty
+        End Function
+        Public Function µс() As String
+            Return String.Empty
+        End Function
+        Public Function µт() As String
+            Return String.Empty
+        End Function
+        Public Function µу() As String
+            Return String.Empty
+        End Function
+        Public Function µФ() As String
+            Return String.Empty
+        End Function
+        Public Function µц() As String
+            Return String.Empty
+        End Function
+        Public Function µч() As String
+            Return String.Empty
+        End Function
+        Public Function µш() As String
+            Return String.Empty
+        End Function
+        Public Function µщ() As String
+            Return String.Empty
+        End Function
+        Public Function µъ() As String
+            Return String.Empty
+        End Function
+        Public Function µы() As String
+            Return String.Empty
+        End Function
+        Public Function µь() As String
+            Return String.Empty
+        End Function
+        Public Function µэ() As String
+            Return String.Empty
+        End Function
+        Public Function µю() As String
+            Return String.Empty
+        End Function
+        Public Function µя() As String
+            Return String.Empty
+        End Function
+        Public Function µё() As String
+            Return String.Empty
+        End Function
+        Public Function µђ() As String
+            Return String.Empty
+        End Function
+        Public Function µѓ() As String
+            Return String.Empty
+        End Function
+        Public Function µє() As String
+            Return String.Empty
+        End Function
+        Public Function µѕ() As String
+            Return String.Empty
+        End Function
+        Public Function µі() As String
+            Return String.Empty
+        End Function
+        Public Function µї() As String
+            Return String.Empty
+        End Function
+        Public Function µј() As String
+            Return String.Empty
+        End Function
+        Public Function µљ() As String
+            Return String.Empty
+        End Function
+        Public Function µњ() As String
+            Return String.Empty
+        End Function
+        Public Function µћ() As String
+            Return String.Empty
+        End Function
+        Public Function µќ() As String
+            Return String.Empty
+        End Function
+        Public Function µў() As String
+            Return String.Empty
+        End Function
+        Public Function µџ() As String
+            Return String.Empty
+        End Function
+        Public Function µґ() As String
+            Return String.Empty
+        End Function
+        Public Function µғ() As String
+            Return String.Empty
+        End Function
+        Public Function µҖ() As String
+            Return String.Empty
+        End Function
+        Public Function µқ() As String
+            Return String.Empty
+        End Function
+        Public Function µҝ() As String
+            Return String.Empty
+        End Function
+        Public Function µң() As String
+            Return String.Empty
+        End Function
+        Public Function µү() As String
+            Return String.Empty
+        End Function
+        Public Function µұ() As String
+            Return String.Empty
+        End Function
+        Public Function µҳ() As String
+            Return String.Empty
+        End Function
+        Public Function µҹ() As String
+            Return String.Empty
+        End Function
+        Public Function µһ() As String
+            Return String.Empty
+        End Function
+        Public Function µә() As String
+            Return String.Empty
+        End Function
+        Public Function µө() As String
+            Return String.Empty
+        End Function
         Public Function ºφ() As String
             Return String.Empty
         End Function
@@ -7779,6 +8298,9 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function Ίκ() As String
+            Return String.Empty
+        End Function
+        Public Function ΰ() As String
             Return String.Empty
         End Function
         Public Function Α() As String
@@ -7997,10 +8519,10 @@ Namespace Global.ma
         Public Function Ιί() As String
             Return String.Empty
         End Function
-        Public Function ΙΔ() As String
+        Public Function Ιδ() As String
             Return String.Empty
         End Function
-        Public Function ΙΕ() As String
+        Public Function Ιε() As String
             Return String.Empty
         End Function
         Public Function ΙΖ() As String
@@ -8159,7 +8681,13 @@ Namespace Global.ma
         Public Function Μª() As String
             Return String.Empty
         End Function
+        Public Function Μµ() As String
+            Return String.Empty
+        End Function
         Public Function Μº() As String
+            Return String.Empty
+        End Function
+        Public Function Μΐ() As String
             Return String.Empty
         End Function
         Public Function Μά() As String
@@ -8172,6 +8700,9 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function Μί() As String
+            Return String.Empty
+        End Function
+        Public Function Μΰ() As String
             Return String.Empty
         End Function
         Public Function ΜΑ() As String
@@ -8201,9 +8732,6 @@ Namespace Global.ma
         Public Function Μι() As String
             Return String.Empty
         End Function
-        Public Function Μΐ() As String
-            Return String.Empty
-        End Function
         Public Function Μκ() As String
             Return String.Empty
         End Function
@@ -8228,6 +8756,9 @@ Namespace Global.ma
         Public Function Μρ() As String
             Return String.Empty
         End Function
+        Public Function Μς() As String
+            Return String.Empty
+        End Function
         Public Function ΜΣ() As String
             Return String.Empty
         End Function
@@ -8235,9 +8766,6 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function Μυ() As String
-            Return String.Empty
-        End Function
-        Public Function Μΰ() As String
             Return String.Empty
         End Function
         Public Function Μφ() As String
@@ -8261,7 +8789,7 @@ Namespace Global.ma
         Public Function Μό() As String
             Return String.Empty
         End Function
-        Public Function µύ() As String
+        Public Function Μύ() As String
             Return String.Empty
         End Function
         Public Function Μώ() As String
@@ -8273,7 +8801,7 @@ Namespace Global.ma
         Public Function ΜБ() As String
             Return String.Empty
         End Function
-        Public Function µВ() As String
+        Public Function ΜВ() As String
             Return String.Empty
         End Function
         Public Function ΜГ() As String
@@ -8327,7 +8855,7 @@ Namespace Global.ma
         Public Function Μу() As String
             Return String.Empty
         End Function
-        Public Function µФ() As String
+        Public Function Μф() As String
             Return String.Empty
         End Function
         Public Function Μц() As String
@@ -8342,22 +8870,22 @@ Namespace Global.ma
         Public Function Μщ() As String
             Return String.Empty
         End Function
-        Public Function µъ() As String
+        Public Function Μъ() As String
             Return String.Empty
         End Function
-        Public Function µы() As String
+        Public Function Μы() As String
             Return String.Empty
         End Function
-        Public Function µь() As String
+        Public Function Μь() As String
             Return String.Empty
         End Function
-        Public Function µэ() As String
+        Public Function Μэ() As String
             Return String.Empty
         End Function
-        Public Function µю() As String
+        Public Function Μю() As String
             Return String.Empty
         End Function
-        Public Function µя() As String
+        Public Function Μя() As String
             Return String.Empty
         End Function
         Public Function ΜЁ() As String
@@ -8372,7 +8900,7 @@ Namespace Global.ma
         Public Function ΜЄ() As String
             Return String.Empty
         End Function
-        Public Function µѕ() As String
+        Public Function ΜЅ() As String
             Return String.Empty
         End Function
         Public Function ΜІ() As String
@@ -8399,16 +8927,16 @@ Namespace Global.ma
         Public Function ΜЎ() As String
             Return String.Empty
         End Function
-        Public Function µџ() As String
+        Public Function Μџ() As String
             Return String.Empty
         End Function
-        Public Function µґ() As String
+        Public Function Μґ() As String
             Return String.Empty
         End Function
-        Public Function µғ() As String
+        Public Function Μғ() As String
             Return String.Empty
         End Function
-        Public Function µҖ() As String
+        Public Function Μҗ() As String
             Return String.Empty
         End Function
         Public Function Μқ() As String
@@ -8420,19 +8948,19 @@ Namespace Global.ma
         Public Function Μң() As String
             Return String.Empty
         End Function
-        Public Function µү() As String
+        Public Function Μү() As String
             Return String.Empty
         End Function
-        Public Function µұ() As String
+        Public Function Μұ() As String
             Return String.Empty
         End Function
-        Public Function µҳ() As String
+        Public Function Μҳ() As String
             Return String.Empty
         End Function
-        Public Function µҹ() As String
+        Public Function Μҹ() As String
             Return String.Empty
         End Function
-        Public Function µһ() As String
+        Public Function Μһ() As String
             Return String.Empty
         End Function
         Public Function Μә() As String
@@ -8447,6 +8975,9 @@ Namespace Global.ma
         Public Function Ξº() As String
             Return String.Empty
         End Function
+        Public Function Ξΐ() As String
+            Return String.Empty
+        End Function
         Public Function Ξά() As String
             Return String.Empty
         End Function
@@ -8457,6 +8988,9 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function Ξί() As String
+            Return String.Empty
+        End Function
+        Public Function Ξΰ() As String
             Return String.Empty
         End Function
         Public Function ΞΑ() As String
@@ -8486,9 +9020,6 @@ Namespace Global.ma
         Public Function Ξι() As String
             Return String.Empty
         End Function
-        Public Function Ξΐ() As String
-            Return String.Empty
-        End Function
         Public Function Ξκ() As String
             Return String.Empty
         End Function
@@ -8513,6 +9044,9 @@ Namespace Global.ma
         Public Function Ξρ() As String
             Return String.Empty
         End Function
+        Public Function Ξς() As String
+            Return String.Empty
+        End Function
         Public Function Ξσ() As String
             Return String.Empty
         End Function
@@ -8520,9 +9054,6 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function Ξυ() As String
-            Return String.Empty
-        End Function
-        Public Function Ξΰ() As String
             Return String.Empty
         End Function
         Public Function Ξφ() As String
@@ -8732,7 +9263,13 @@ Namespace Global.ma
         Public Function Οª() As String
             Return String.Empty
         End Function
+        Public Function Οµ() As String
+            Return String.Empty
+        End Function
         Public Function Οº() As String
+            Return String.Empty
+        End Function
+        Public Function Οΐ() As String
             Return String.Empty
         End Function
         Public Function Οά() As String
@@ -8745,6 +9282,9 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function Οί() As String
+            Return String.Empty
+        End Function
+        Public Function Οΰ() As String
             Return String.Empty
         End Function
         Public Function Οα() As String
@@ -8774,9 +9314,6 @@ Namespace Global.ma
         Public Function ΟΙ() As String
             Return String.Empty
         End Function
-        Public Function Οΐ() As String
-            Return String.Empty
-        End Function
         Public Function Οκ() As String
             Return String.Empty
         End Function
@@ -8801,6 +9338,9 @@ Namespace Global.ma
         Public Function Ορ() As String
             Return String.Empty
         End Function
+        Public Function Ος() As String
+            Return String.Empty
+        End Function
         Public Function Οσ() As String
             Return String.Empty
         End Function
@@ -8808,9 +9348,6 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function Ου() As String
-            Return String.Empty
-        End Function
-        Public Function Οΰ() As String
             Return String.Empty
         End Function
         Public Function Οφ() As String
@@ -9020,7 +9557,13 @@ Namespace Global.ma
         Public Function Πª() As String
             Return String.Empty
         End Function
+        Public Function Πµ() As String
+            Return String.Empty
+        End Function
         Public Function Πº() As String
+            Return String.Empty
+        End Function
+        Public Function Πΐ() As String
             Return String.Empty
         End Function
         Public Function ΠΈ() As String
@@ -9048,12 +9591,6 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function ΠΖ() As String
-            Return String.Empty
-        End Function
-        Public Function Πΐ() As String
-            Return String.Empty
-        End Function
-        Public Function Πµ() As String
             Return String.Empty
         End Function
         Public Function ΠΌ() As String
@@ -9389,7 +9926,13 @@ Namespace Global.ma
         Public Function ς() As String
             Return String.Empty
         End Function
+        Public Function Σµ() As String
+            Return String.Empty
+        End Function
         Public Function Σº() As String
+            Return String.Empty
+        End Function
+        Public Function Σΐ() As String
             Return String.Empty
         End Function
         Public Function ΣΈ() As String
@@ -9428,9 +9971,6 @@ Namespace Global.ma
         Public Function ΣΙ() As String
             Return String.Empty
         End Function
-        Public Function Σΐ() As String
-            Return String.Empty
-        End Function
         Public Function Σκ() As String
             Return String.Empty
         End Function
@@ -9453,6 +9993,9 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function Σρ() As String
+            Return String.Empty
+        End Function
+        Public Function Σς() As String
             Return String.Empty
         End Function
         Public Function Σσ() As String
@@ -9671,10 +10214,10 @@ Namespace Global.ma
         Public Function Τª() As String
             Return String.Empty
         End Function
-        Public Function Τº() As String
+        Public Function Τµ() As String
             Return String.Empty
         End Function
-        Public Function Τµ() As String
+        Public Function Τº() As String
             Return String.Empty
         End Function
         Public Function ΤΨ() As String
@@ -9794,10 +10337,10 @@ Namespace Global.ma
         Public Function Υª() As String
             Return String.Empty
         End Function
-        Public Function Υº() As String
+        Public Function Υµ() As String
             Return String.Empty
         End Function
-        Public Function ΰ() As String
+        Public Function Υº() As String
             Return String.Empty
         End Function
         Public Function ΥΑ() As String
@@ -9828,9 +10371,6 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function ΥΚ() As String
-            Return String.Empty
-        End Function
-        Public Function Υµ() As String
             Return String.Empty
         End Function
         Public Function ΥΧ() As String
@@ -10040,6 +10580,9 @@ Namespace Global.ma
         Public Function Ќ() As String
             Return String.Empty
         End Function
+        Public Function ў() As String
+            Return String.Empty
+        End Function
         Public Function џ() As String
             Return String.Empty
         End Function
@@ -10154,6 +10697,9 @@ Namespace Global.ma
         Public Function 先頭記号2() As String
             Return String.Empty
         End Function
+        Public Function 入れ替え問合せ() As String
+            Return String.Empty
+        End Function
         Public Function 入力項目出力文字() As String
             Return String.Empty
         End Function
@@ -10217,6 +10763,12 @@ Namespace Global.ma
         Public Function 破線() As String
             Return String.Empty
         End Function
+        Public Function 程利_復() As String
+            Return String.Empty
+        End Function
+        Public Function 程利_止() As String
+            Return String.Empty
+        End Function
         Public Function 総壁開口面積印刷() As String
             Return String.Empty
         End Function
@@ -10232,6 +10784,15 @@ Namespace Global.ma
         Public Function 表題末尾() As String
             Return String.Empty
         End Function
+        Public Function 記号_副() As String
+            Return String.Empty
+        End Function
+        Public Function 記号_正() As String
+            Return String.Empty
+        End Function
+        Public Function 警告_処理続行() As String
+            Return String.Empty
+        End Function
         Public Function 透かしフォント名() As String
             Return String.Empty
         End Function
@@ -10242,6 +10803,9 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function 透かし文字フォント() As String
+            Return String.Empty
+        End Function
+        Public Function 達率() As String
             Return String.Empty
         End Function
         Public Function 開口位置寸法一覧() As String
