@@ -28,7 +28,7 @@ Partial Public Class zokuseihensyu
 		If RadioButtonＹ方向.Checked Then
 			ma.mh.SutiNyurokuData(2) = CallByName(eventSender, ma.ml.kff(), CallType.Get)
 		End If
-		Call tpt()
+		Call 基準位置表示()
 Saisy: 
 		' Reset all nine to Silver first. The grey centre and the light-cyan selection are then
 		' applied over that base, in that order, so a selected CM ends cyan, not Gray.
@@ -268,7 +268,7 @@ Haha:
         ' KabeBairitu is shown using the format string from ma.ml.khl().
         Label性能壁倍率.Text = Format(ma.mh.KabeBairitu, ma.ml.khl())
         ma.mh.SutiNyurokuData(6) = CallByName(eventSender, ma.ml.kff(), CallType.Get)
-        Call Z()
+        Call MenZaiSeinoHyoji()
     End Sub
 #End Region
 

@@ -74,8 +74,8 @@ Partial Public Class zokuseihensyu
     Private Sub Combo部屋名_Click(ByVal aa As System.Object, ByVal ab As System.EventArgs) Handles Combo部屋名.Click
 
         ' When Kaidate is 0, these three names are refused and the box is cleared.
-        If (ma.mh.Kaidate = 0) And (Combo部屋名.Text = menj.TENJ_H() Or Combo部屋名.Text = menj.TENJ_Y() Or Combo部屋名.Text = menj.DEFAULTS_kfz()) Then
-            MessageBox.Show(menj.MSG_kga1, menj.TENJ_k, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        If (ma.mh.Kaidate = 0) And (Combo部屋名.Text = ml.TENJ_H() Or Combo部屋名.Text = ml.TENJ_Y() Or Combo部屋名.Text = ml.kfz()) Then
+            MessageBox.Show(ml.MSG_kga1, ml.TENJ_k, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Combo部屋名.Text = ""
         End If
     End Sub
@@ -101,13 +101,13 @@ Partial Public Class zokuseihensyu
 
         ' With no file, delete stops here, while add goes on with an empty list and creates the
         ' file.
-        If Dir(ma.mh.KihonFolder & menj.KIHO_部屋) = "" Then
+        If Dir(ma.mh.KihonFolder & ml.ұ) = "" Then
             If aa.Tag = 1 Then
                 Exit Sub
             End If
         Else
             FN = FreeFile()
-            FileOpen(FN, ma.mh.KihonFolder & menj.KIHO_部屋, OpenMode.Input)
+            FileOpen(FN, ma.mh.KihonFolder & ml.ұ, OpenMode.Input)
             Dim R As Integer = 0
             Do Until EOF(FN)
                 jzd(R) = LineInput(FN)
@@ -127,18 +127,18 @@ Partial Public Class zokuseihensyu
         ' Tag 0 adds, 1 deletes and 2 sets TENJ_H. Tag 2 is refused when Kaidate is 0, the same
         ' rule the combo click enforces.
         If aa.Tag = 0 Then
-            If MessageBox.Show(menj.MSG_kga5, menj.TENJ_kt, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then
+            If MessageBox.Show(ml.MSG_kga5, ml.TENJ_kt, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then
                 Exit Sub
             End If
 
-            fnn = Dir(ma.mh.KihonFolder & menj.KIHO_部屋, FileAttribute.Normal)
+            fnn = Dir(ma.mh.KihonFolder & ml.ұ, FileAttribute.Normal)
             If fnn <> "" Then
                 For i = 0 To 100
                     If jzd(i) = "" Then
                         Exit For
                     End If
                     If Combo部屋名.Text = jzd(i) Then
-                        MessageBox.Show(menj.MSG_kga15, menj.TENJ_ss, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+                        MessageBox.Show(ml.MSG_kga15, ml.TENJ_ss, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
                         Exit Sub
                     End If
                 Next i
@@ -146,7 +146,7 @@ Partial Public Class zokuseihensyu
                 ' i is the first free slot. 101 means every slot is taken.
                 i1 = i
                 If i1 = 101 Then
-                    MessageBox.Show(menj.MSG_kga6, menj.TENJ_ss, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+                    MessageBox.Show(ml.MSG_kga6, ml.TENJ_ss, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
                     Exit Sub
                 End If
             Else
@@ -158,11 +158,11 @@ Partial Public Class zokuseihensyu
 
             Combo部屋名.Items.Clear()
             ' The file is always rewritten in full from jzd, not appended to.
-            If Dir(ma.mh.KihonFolder & menj.KIHO_部屋, FileAttribute.Normal) <> "" Then
-                File.Delete(ma.mh.KihonFolder & menj.KIHO_部屋)
+            If Dir(ma.mh.KihonFolder & ml.ұ, FileAttribute.Normal) <> "" Then
+                File.Delete(ma.mh.KihonFolder & ml.ұ)
             End If
             FN = FreeFile()
-            FileOpen(FN, ma.mh.KihonFolder & menj.KIHO_部屋, OpenMode.Output)
+            FileOpen(FN, ma.mh.KihonFolder & ml.ұ, OpenMode.Output)
             If i1 = 0 Then
             Else
                 For i = 0 To i1 - 1
@@ -179,7 +179,7 @@ Partial Public Class zokuseihensyu
 
             My.Forms.maincad.List室名一覧.Items.Clear()
             FN = FreeFile()
-            FileOpen(FN, ma.mh.KihonFolder & menj.KIHO_部屋, OpenMode.Input)
+            FileOpen(FN, ma.mh.KihonFolder & ml.ұ, OpenMode.Input)
             ' The main list is rebuilt as a blank line, the file's names, TENJ_H, then another
             ' blank line. The delete branch keeps the same layout.
             My.Forms.maincad.List室名一覧.Items.Add("")
@@ -190,14 +190,14 @@ Partial Public Class zokuseihensyu
             Ch(0) = FN
             FileClose(Ch)
 
-            My.Forms.maincad.List室名一覧.Items.Add(menj.TENJ_H)
+            My.Forms.maincad.List室名一覧.Items.Add(ml.TENJ_H)
             My.Forms.maincad.List室名一覧.Items.Add("")
 
         ElseIf aa.Tag = 1 Then
-            If MessageBox.Show(menj.MSG_kga7, menj.TENJ_kt, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then
+            If MessageBox.Show(ml.MSG_kga7, ml.TENJ_kt, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then
                 Exit Sub
             End If
-            fnn = Dir(ma.mh.KihonFolder & menj.KIHO_部屋, FileAttribute.Normal)
+            fnn = Dir(ma.mh.KihonFolder & ml.ұ, FileAttribute.Normal)
             If fnn <> "" Then
                 For i = 0 To 100
                     If Combo部屋名.Text = jzd(i) Then
@@ -206,7 +206,7 @@ Partial Public Class zokuseihensyu
                 Next i
                 ' 101 means the name was not found in the list.
                 If i = 101 Then
-                    MessageBox.Show(menj.MSG_kga8, menj.TENJ_ss, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+                    MessageBox.Show(ml.MSG_kga8, ml.TENJ_ss, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
                     Exit Sub
                 End If
             End If
@@ -214,11 +214,11 @@ Partial Public Class zokuseihensyu
             name1 = Combo部屋名.Text
 
             Combo部屋名.Items.Clear()
-            If Dir(ma.mh.KihonFolder & menj.KIHO_部屋, FileAttribute.Normal) <> "" Then
-                File.Delete(ma.mh.KihonFolder & menj.KIHO_部屋)
+            If Dir(ma.mh.KihonFolder & ml.ұ, FileAttribute.Normal) <> "" Then
+                File.Delete(ma.mh.KihonFolder & ml.ұ)
             End If
             FN = FreeFile()
-            FileOpen(FN, ma.mh.KihonFolder & menj.KIHO_部屋, OpenMode.Output)
+            FileOpen(FN, ma.mh.KihonFolder & ml.ұ, OpenMode.Output)
             ' Every entry equal to the name is dropped, duplicates included.
             For i = 0 To 100
                 If jzd(i) = "" Then
@@ -236,7 +236,7 @@ Partial Public Class zokuseihensyu
 
             My.Forms.maincad.List室名一覧.Items.Clear()
             FN = FreeFile()
-            FileOpen(FN, ma.mh.KihonFolder & menj.KIHO_部屋, OpenMode.Input)
+            FileOpen(FN, ma.mh.KihonFolder & ml.ұ, OpenMode.Input)
             My.Forms.maincad.List室名一覧.Items.Add("")
             Do Until EOF(FN)
                 My.Forms.maincad.List室名一覧.Items.Add(LineInput(FN))
@@ -245,20 +245,20 @@ Partial Public Class zokuseihensyu
             Ch(0) = FN
             FileClose(Ch)
 
-            My.Forms.maincad.List室名一覧.Items.Add(menj.TENJ_H)
+            My.Forms.maincad.List室名一覧.Items.Add(ml.TENJ_H)
             My.Forms.maincad.List室名一覧.Items.Add("")
         ElseIf aa.Tag = 2 Then '２階の時
             If ma.mh.Kaidate = 0 Then 'まず１階かどうかをチェック
-                MessageBox.Show(menj.MSG_kga16, menj.TENJ_k, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                MessageBox.Show(ml.MSG_kga16, ml.TENJ_k, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Combo部屋名.Text = ""
             Else
-                Combo部屋名.Text = menj.TENJ_H
+                Combo部屋名.Text = ml.TENJ_H
             End If
         End If
         Exit Sub
 
 ERR_SUB:
-        MessageBox.Show(menj.MSG_ks16, menj.TENJ_e, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        MessageBox.Show(ml.MSG_ks16, ml.TENJ_e, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
     End Sub
 
@@ -267,7 +267,7 @@ ERR_SUB:
 
         If aa.Tag = 7 Then '斜め軸長からの増減時
             If Val(Text斜め軸長.Text) + Val(Text斜め軸増減.Text) <= 0 Then
-                MessageBox.Show(menj.MSG_kga3, menj.TENJ_k, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                MessageBox.Show(ml.MSG_kga3, ml.TENJ_k, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
 
@@ -281,13 +281,13 @@ ERR_SUB:
             ' The diagonal must be updated before the X and Y lines, which read it back from the
             ' text box.
             Text斜め軸長.Text = Val(Text斜め軸長.Text) + Val(Text斜め軸増減.Text)
-            Text斜め軸増減.Text = menj.KEISY_DISP_ND
+            Text斜め軸増減.Text = ml.җ
 
             ' Scales X and Y by the same ratio as the new diagonal to the stored one. With jzm 3,
             ' jzn 4, jzl 5 and a new diagonal of 10, X becomes 6 and Y becomes 8. Math.Round
             ' rounds halves to even.
-            TextＸ方向長.Text = Format(Math.Round((jzm * Val(Text斜め軸長.Text)) / jzl), menj.KEISY_DISP_ND)
-            TextＹ方向長.Text = Format(Math.Round((jzn * Val(Text斜め軸長.Text)) / jzl), menj.KEISY_DISP_ND)
+            TextＸ方向長.Text = Format(Math.Round((jzm * Val(Text斜め軸長.Text)) / jzl), ml.җ)
+            TextＹ方向長.Text = Format(Math.Round((jzn * Val(Text斜め軸長.Text)) / jzl), ml.җ)
 
             ' The rounded lengths, cut to one decimal, become the base for the next step, so
             ' repeated steps scale from displayed values.
@@ -304,11 +304,11 @@ ERR_SUB:
         ElseIf aa.Tag = 3 Then
             ma.mh.ZoGenChi(2) = Val(Text斜め軸増減.Text)
         ElseIf aa.Tag = 4 Then
-            TextＸ方向増減.Text = Format(ma.mh.ZoGenChi(0), menj.KEISY_DISP_ND)
+            TextＸ方向増減.Text = Format(ma.mh.ZoGenChi(0), ml.җ)
         ElseIf aa.Tag = 5 Then
-            TextＹ方向増減.Text = Format(ma.mh.ZoGenChi(1), menj.KEISY_DISP_ND)
+            TextＹ方向増減.Text = Format(ma.mh.ZoGenChi(1), ml.җ)
         ElseIf aa.Tag = 6 Then
-            Text斜め軸増減.Text = Format(ma.mh.ZoGenChi(2), menj.KEISY_DISP_ND)
+            Text斜め軸増減.Text = Format(ma.mh.ZoGenChi(2), ml.җ)
         End If
     End Sub
 
@@ -319,24 +319,24 @@ ERR_SUB:
         ' zone 2, 10/11 zone 3, 14/15 zone 4. The amount is multiplier times distance over 1000,
         ' so 2.5 and 1820 give 4.55.
         If (aa.Tag = 2) Or (aa.Tag = 3) Then
-            Text合成ゾーン１床量.Text = Format(Val(Text合成ゾーン１床倍.Text) * Val(Text合成ゾーン１距離.Text) / 1000, menj.KEISY_DISP_ST)
+            Text合成ゾーン１床量.Text = Format(Val(Text合成ゾーン１床倍.Text) * Val(Text合成ゾーン１距離.Text) / 1000, ml.kfa)
             ' Val reads empty or non-numeric text as 0, so an incomplete pair leaves the amount
             ' blank rather than 0.
             If Val(Text合成ゾーン１床量.Text) = 0 Then
                 Text合成ゾーン１床量.Text = ""
             End If
         ElseIf (aa.Tag = 6) Or (aa.Tag = 7) Then
-            Text合成ゾーン２床量.Text = Format(Val(Text合成ゾーン２床倍.Text) * Val(Text合成ゾーン２距離.Text) / 1000, menj.KEISY_DISP_ST)
+            Text合成ゾーン２床量.Text = Format(Val(Text合成ゾーン２床倍.Text) * Val(Text合成ゾーン２距離.Text) / 1000, ml.kfa)
             If Val(Text合成ゾーン２床量.Text) = 0 Then
                 Text合成ゾーン２床量.Text = ""
             End If
         ElseIf (aa.Tag = 10) Or (aa.Tag = 11) Then
-            Text合成ゾーン３床量.Text = Format(Val(Text合成ゾーン３床倍.Text) * Val(Text合成ゾーン３距離.Text) / 1000, menj.KEISY_DISP_ST)
+            Text合成ゾーン３床量.Text = Format(Val(Text合成ゾーン３床倍.Text) * Val(Text合成ゾーン３距離.Text) / 1000, ml.kfa)
             If Val(Text合成ゾーン３床量.Text) = 0 Then
                 Text合成ゾーン３床量.Text = ""
             End If
         ElseIf (aa.Tag = 14) Or (aa.Tag = 15) Then
-            Text合成ゾーン４床量.Text = Format(Val(Text合成ゾーン４床倍.Text) * Val(Text合成ゾーン４距離.Text) / 1000, menj.KEISY_DISP_ST)
+            Text合成ゾーン４床量.Text = Format(Val(Text合成ゾーン４床倍.Text) * Val(Text合成ゾーン４距離.Text) / 1000, ml.kfa)
             If Val(Text合成ゾーン４床量.Text) = 0 Then
                 Text合成ゾーン４床量.Text = ""
             End If
@@ -348,8 +348,8 @@ ERR_SUB:
     Private Sub Text数値_KeyPress(ByVal aa As System.Object, ByVal ab As System.Windows.Forms.KeyPressEventArgs) Handles Text回転角度.KeyPress, Text火打Ｘオフセット.KeyPress, Text火打Ｙオフセット.KeyPress, TextＹ座標オフセット.KeyPress, TextＸ座標オフセット.KeyPress, Text物置高.KeyPress, TextＸ座標基準.KeyPress, TextＹ座標基準.KeyPress, Text斜め軸長.KeyPress, TextＹ方向長.KeyPress, TextＸ方向増減.KeyPress, TextＹ方向増減.KeyPress, Text斜め軸増減.KeyPress, TextBox1.KeyPress
 
         '数値及び「小数点」及びマイナス記号以外は入力無効にする
-        If (ab.KeyChar < menj.NKEISY_INPTT_ZERO) Or (ab.KeyChar > menj.NKEISY_INPTT_9) Then
-            If (ab.KeyChar <> menj.KEISY_INPTT_TEN) And (ab.KeyChar <> menj.KEISY_INPTT_GENTN) And (ab.KeyChar <> menj.KEISY_INPTT_MAINAS) Then
+        If (ab.KeyChar < ml.kfb) Or (ab.KeyChar > ml.kfc) Then
+            If (ab.KeyChar <> ml.kfd) And (ab.KeyChar <> ml.kfe) And (ab.KeyChar <> ml.kfs) Then
                 ab.Handled = True
             End If
         End If

@@ -273,7 +273,7 @@ Partial Public Class zokuseihensyu
         jzw(1) = 0
         jzw(2) = 0
 
-        kas()
+        HekiKukakuSen代入()
         kat()
 
         ' If HekisenNO is not 4, or YukaKukakuHoko is neither 1 nor 2 (ha stays 0), the selection

@@ -35,7 +35,7 @@ Partial Public Class zokuseihensyu
             If Radio壁線方向基点1.Checked = True Then
                 ' Answering No returns before any coordinate is changed, so hekisenZahyo and
                 ' CadData stay as they were.
-                If MessageBox.Show(Message1, MessageTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.No Then Exit Sub
+                If MessageBox.Show(ml.Message1, ml.MessageTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.No Then Exit Sub
 
                 For a = 1 To 4
                     ' Only lines not lying on rinkaku0(1) move, so the reference side stays fixed
@@ -46,7 +46,7 @@ Partial Public Class zokuseihensyu
                 Next
 
             ElseIf Radio壁線方向基点2.Checked = True Then
-                If MessageBox.Show(Message2, MessageTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.No Then Exit Sub
+                If MessageBox.Show(ml.Message2, ml.MessageTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.No Then Exit Sub
 
                 For a = 1 To 4
                     If rinkaku0(2) <> hekisenZahyo(a, 1) Then hekisenZahyo(a, 1) = rinkaku0(2) - Val(Text壁線方向距離変更.Text)
@@ -58,7 +58,7 @@ Partial Public Class zokuseihensyu
         ElseIf YukaKukakuHoko = 2 Then
 
             If Radio壁線方向基点1.Checked = True Then
-                If MessageBox.Show(Message5, MessageTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.No Then Exit Sub
+                If MessageBox.Show(ml.Message5, ml.MessageTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.No Then Exit Sub
 
                 For a = 1 To 4
                     ' In direction 2 the y columns (2 and 4) move instead of x, and base 1
@@ -68,7 +68,7 @@ Partial Public Class zokuseihensyu
                 Next
 
             ElseIf Radio壁線方向基点2.Checked = True Then
-                If MessageBox.Show(Message6, MessageTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.No Then Exit Sub
+                If MessageBox.Show(ml.Message6, ml.MessageTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.No Then Exit Sub
 
                 For a = 1 To 4
                     If rinkaku0(1) <> hekisenZahyo(a, 2) Then hekisenZahyo(a, 2) = rinkaku0(1) + Val(Text壁線方向距離変更.Text)
@@ -236,11 +236,11 @@ End Sub
                 ' adds 0.91 before truncating. Example: 12.83 over 3 braces gives 42.77, so 4.2
                 ' with mode 1 and 4.3 with modes 2 and 3. Exact tenths such as 3.0 never move up.
                 If HiutiMensekiChk = 1 Then
-                    Label負担面積.Text = Format(Fix(Val(CadData(WWorkLine, 10)) * 10 / Honsu) / 10, җ())
+                    Label負担面積.Text = Format(Fix(Val(CadData(WWorkLine, 10)) * 10 / Honsu) / 10, ml.җ())
                 ElseIf HiutiMensekiChk = 2 Then
-                    Label負担面積.Text = Format(Fix(Val(CadData(WWorkLine, 10)) * 10 / Honsu + 0.51) / 10, җ())
+                    Label負担面積.Text = Format(Fix(Val(CadData(WWorkLine, 10)) * 10 / Honsu + 0.51) / 10, ml.җ())
                 Else
-                    Label負担面積.Text = Format(Fix(Val(CadData(WWorkLine, 10)) * 10 / Honsu + 0.91) / 10, җ())
+                    Label負担面積.Text = Format(Fix(Val(CadData(WWorkLine, 10)) * 10 / Honsu + 0.91) / 10, ml.җ())
                 End If
                 ' The value is read back from the formatted label, so the calculation uses the
                 ' rounded figure shown. yukasityo and yukasitya are read only after
@@ -248,7 +248,7 @@ End Sub
                 yukasityb = CSng(Val(Label負担面積.Text))
                 HiutiSanteiSub()
                 Label仕様番号.Text = CStr(yukasityo)
-                Label床倍率.Text = Format(yukasitya, kfa())
+                Label床倍率.Text = Format(yukasitya, ml.kfa())
             Else
                 Label負担面積.Text = ""
                 Label仕様番号.Text = ""
@@ -287,16 +287,16 @@ End Sub
             Label本数.Text = CStr(Honsu)
             If Honsu > 0 Then
                 If HiutiMensekiChk = 1 Then
-                    Label負担面積.Text = Format(Fix(Val(CadData(WWorkLine, 10)) * 10 / Honsu) / 10, җ())
+                    Label負担面積.Text = Format(Fix(Val(CadData(WWorkLine, 10)) * 10 / Honsu) / 10, ml.җ())
                 ElseIf HiutiMensekiChk = 2 Then
-                    Label負担面積.Text = Format(Fix(Val(CadData(WWorkLine, 10)) * 10 / Honsu + 0.51) / 10, җ())
+                    Label負担面積.Text = Format(Fix(Val(CadData(WWorkLine, 10)) * 10 / Honsu + 0.51) / 10, ml.җ())
                 Else
-                    Label負担面積.Text = Format(Fix(Val(CadData(WWorkLine, 10)) * 10 / Honsu + 0.91) / 10, җ())
+                    Label負担面積.Text = Format(Fix(Val(CadData(WWorkLine, 10)) * 10 / Honsu + 0.91) / 10, ml.җ())
                 End If
                 yukasityb = CSng(Val(Label負担面積.Text))
                 HiutiSanteiSub()
                 Label仕様番号.Text = CStr(yukasityo)
-                Label床倍率.Text = Format(yukasitya, kfa())
+                Label床倍率.Text = Format(yukasitya, ml.kfa())
             Else
                 Label負担面積.Text = ""
                 Label仕様番号.Text = ""

@@ -256,9 +256,9 @@ Partial Public Class zokuseihensyu
         If TutiKABEBairituChk = False Then
             ' The framing method chosen on maincad decides which check runs.
             If maincad.Radio軸組工法.Checked = True Then
-                Call 軸組チェック()
+                Call 壁仕様リスト表示()
             Else
-                Call 枠組チェック()
+                Call WakuKabeSiyoHyoji()
             End If
         Else
             ListBox8.Items.Clear()

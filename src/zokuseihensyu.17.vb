@@ -32,24 +32,24 @@ Partial Public Class zokuseihensyu
 				End If
 				' Column 6 is always the first number shown, even when the second one came from
 				' column 8 or 13.
-				ac = Common.Texts.特殊壁文字列1() & Format(Val(ma.mh.KabeYoso(aa, 6)), Common.Texts.数値書式文字列()) & Common.Texts.特殊壁文字列2() & Format(ab, Common.Texts.数値書式文字列()) & Common.Texts.特殊壁文字列3()
+				ac = ml.わせ定() & Format(Val(ma.mh.KabeYoso(aa, 6)), ml.小数書式()) & ml.閉じ括弧() & Format(ab, ml.小数書式()) & ml.改行()
 				' Columns 0 to 2 are each appended after the 特殊壁文字列4 prefix. 特殊壁文字列3 goes between
 				' them only when a later column is non-empty, so no separator trails. Example:
 				' with columns 0 and 2 set and column 1 blank, exactly one separator is added.
 				If ma.mh.KabeYoso(aa, 0) <> "" Then
-					ac = ac & Common.Texts.特殊壁文字列4() & ma.mh.KabeYoso(aa, 0)
+					ac = ac & ml.わせ大扉() & ma.mh.KabeYoso(aa, 0)
 					If ma.mh.KabeYoso(aa, 1) <> "" Or ma.mh.KabeYoso(aa, 2) <> "" Then
-						ac = ac & Common.Texts.特殊壁文字列3()
+						ac = ac & ml.改行()
 					End If
 				End If
 				If ma.mh.KabeYoso(aa, 1) <> "" Then
-					ac = ac & Common.Texts.特殊壁文字列4() & ma.mh.KabeYoso(aa, 1)
+					ac = ac & ml.わせ大扉() & ma.mh.KabeYoso(aa, 1)
 					If ma.mh.KabeYoso(aa, 2) <> "" Then
-						ac = ac & Common.Texts.特殊壁文字列3()
+						ac = ac & ml.改行()
 					End If
 				End If
 				If ma.mh.KabeYoso(aa, 2) <> "" Then
-					ac = ac & Common.Texts.特殊壁文字列4() & ma.mh.KabeYoso(aa, 2)
+					ac = ac & ml.わせ大扉() & ma.mh.KabeYoso(aa, 2)
 				End If
 				Select Case aa
 					Case 0
@@ -223,345 +223,345 @@ Partial Public Class zokuseihensyu
 		' brace direction group ends up disabled.
 		ListBox8.Visible = True
 		If RadioButton壁05.Checked Then
-			ListBox8.Items.Add(Common.Texts.壁倍率文字列05())
+			ListBox8.Items.Add(ml.к())
 			' Wherever TutinuriKABEChk is tested, the last item added is 仕様文字列02 when it is off,
 			' and 仕様文字列01 or 07 when it is on. Wherever Tekkin9Chk is tested, it picks 03 over 04,
 			' or 09 over 10.
 			If ma.mh.TutinuriKABEChk Then
-				ListBox8.Items.Add(Common.Texts.仕様文字列01())
+				ListBox8.Items.Add(ml.ш())
 			Else
-				ListBox8.Items.Add(Common.Texts.仕様文字列02())
+				ListBox8.Items.Add(ml.щ())
 			End If
 		ElseIf RadioButton壁10.Checked Then
-			ListBox8.Items.Add(Common.Texts.壁倍率文字列10())
+			ListBox8.Items.Add(ml.л())
 			' The number of specification choices differs by rating: none at 0.5, two at 1.0, up
 			' to eight at 3.5, 4.0 and 5.0. If the checked Radio壁仕様 has no branch for the current
 			' rating, only the rating line is listed.
 			If Radio壁仕様1.Checked Then
 				If ma.mh.Tekkin9Chk Then
-					ListBox8.Items.Add(Common.Texts.仕様文字列03())
+					ListBox8.Items.Add(ml.pjo())
 				Else
-					ListBox8.Items.Add(Common.Texts.仕様文字列04())
+					ListBox8.Items.Add(ml.ы())
 				End If
 			ElseIf Radio壁仕様2.Checked Then
-				ListBox8.Items.Add(Common.Texts.仕様文字列05())
+				ListBox8.Items.Add(ml.ь())
 			End If
 		ElseIf RadioButton壁15.Checked Then
-			ListBox8.Items.Add(Common.Texts.壁倍率文字列15())
+			ListBox8.Items.Add(ml.м())
 			If Radio壁仕様1.Checked Then
-				ListBox8.Items.Add(Common.Texts.仕様文字列06())
+				ListBox8.Items.Add(ml.э())
 			ElseIf Radio壁仕様2.Checked Then
-				ListBox8.Items.Add(Common.Texts.仕様文字列05())
+				ListBox8.Items.Add(ml.ь())
 			ElseIf Radio壁仕様3.Checked Then
 				If ma.mh.TutinuriKABEChk Then
 					If ma.mh.Tekkin9Chk Then
-						ListBox8.Items.Add(Common.Texts.仕様文字列03())
+						ListBox8.Items.Add(ml.pjo())
 					Else
-						ListBox8.Items.Add(Common.Texts.仕様文字列04())
+						ListBox8.Items.Add(ml.ы())
 					End If
-					ListBox8.Items.Add(Common.Texts.仕様文字列07())
+					ListBox8.Items.Add(ml.ю())
 				Else
 					If ma.mh.Tekkin9Chk Then
-						ListBox8.Items.Add(Common.Texts.仕様文字列03())
+						ListBox8.Items.Add(ml.pjo())
 					Else
-						ListBox8.Items.Add(Common.Texts.仕様文字列04())
+						ListBox8.Items.Add(ml.ы())
 					End If
-					ListBox8.Items.Add(Common.Texts.仕様文字列02())
+					ListBox8.Items.Add(ml.щ())
 				End If
 			ElseIf Radio壁仕様4.Checked Then
 				If ma.mh.TutinuriKABEChk Then
-					ListBox8.Items.Add(Common.Texts.仕様文字列05())
-					ListBox8.Items.Add(Common.Texts.仕様文字列01())
+					ListBox8.Items.Add(ml.ь())
+					ListBox8.Items.Add(ml.ш())
 				Else
-					ListBox8.Items.Add(Common.Texts.仕様文字列05())
-					ListBox8.Items.Add(Common.Texts.仕様文字列02())
+					ListBox8.Items.Add(ml.ь())
+					ListBox8.Items.Add(ml.щ())
 				End If
 			End If
 		ElseIf RadioButton壁20.Checked Then
-			ListBox8.Items.Add(Common.Texts.壁倍率文字列20())
+			ListBox8.Items.Add(ml.н())
 			If Radio壁仕様1.Checked Then
-				ListBox8.Items.Add(Common.Texts.仕様文字列08())
+				ListBox8.Items.Add(ml.я())
 			ElseIf Radio壁仕様2.Checked Then
 				If ma.mh.Tekkin9Chk Then
-					ListBox8.Items.Add(Common.Texts.仕様文字列09())
+					ListBox8.Items.Add(ml.ё())
 				Else
-					ListBox8.Items.Add(Common.Texts.仕様文字列10())
+					ListBox8.Items.Add(ml.ђ())
 				End If
 			ElseIf Radio壁仕様3.Checked Then
-				ListBox8.Items.Add(Common.Texts.仕様文字列05())
+				ListBox8.Items.Add(ml.ь())
 			ElseIf Radio壁仕様4.Checked Then
 				If ma.mh.TutinuriKABEChk Then
-					ListBox8.Items.Add(Common.Texts.仕様文字列06())
-					ListBox8.Items.Add(Common.Texts.仕様文字列07())
+					ListBox8.Items.Add(ml.э())
+					ListBox8.Items.Add(ml.ю())
 				Else
-					ListBox8.Items.Add(Common.Texts.仕様文字列06())
-					ListBox8.Items.Add(Common.Texts.仕様文字列02())
+					ListBox8.Items.Add(ml.э())
+					ListBox8.Items.Add(ml.щ())
 				End If
 			ElseIf Radio壁仕様5.Checked Then
 				If ma.mh.TutinuriKABEChk Then
-					ListBox8.Items.Add(Common.Texts.仕様文字列05())
-					ListBox8.Items.Add(Common.Texts.仕様文字列01())
+					ListBox8.Items.Add(ml.ь())
+					ListBox8.Items.Add(ml.ш())
 				Else
-					ListBox8.Items.Add(Common.Texts.仕様文字列05())
-					ListBox8.Items.Add(Common.Texts.仕様文字列02())
+					ListBox8.Items.Add(ml.ь())
+					ListBox8.Items.Add(ml.щ())
 				End If
 			End If
 		ElseIf RadioButton壁25.Checked Then
-			ListBox8.Items.Add(Common.Texts.壁倍率文字列25())
+			ListBox8.Items.Add(ml.о())
 			If Radio壁仕様1.Checked Then
-				ListBox8.Items.Add(Common.Texts.仕様文字列05())
+				ListBox8.Items.Add(ml.ь())
 			ElseIf Radio壁仕様2.Checked Then
 				If ma.mh.TutinuriKABEChk Then
-					ListBox8.Items.Add(Common.Texts.仕様文字列08())
-					ListBox8.Items.Add(Common.Texts.仕様文字列07())
+					ListBox8.Items.Add(ml.я())
+					ListBox8.Items.Add(ml.ю())
 				Else
-					ListBox8.Items.Add(Common.Texts.仕様文字列08())
-					ListBox8.Items.Add(Common.Texts.仕様文字列02())
+					ListBox8.Items.Add(ml.я())
+					ListBox8.Items.Add(ml.щ())
 				End If
 			ElseIf Radio壁仕様3.Checked Then
 				If ma.mh.TutinuriKABEChk Then
 					If ma.mh.Tekkin9Chk Then
-						ListBox8.Items.Add(Common.Texts.仕様文字列09())
+						ListBox8.Items.Add(ml.ё())
 					Else
-						ListBox8.Items.Add(Common.Texts.仕様文字列10())
+						ListBox8.Items.Add(ml.ђ())
 					End If
-					ListBox8.Items.Add(Common.Texts.仕様文字列07())
+					ListBox8.Items.Add(ml.ю())
 				Else
 					If ma.mh.Tekkin9Chk Then
-						ListBox8.Items.Add(Common.Texts.仕様文字列09())
+						ListBox8.Items.Add(ml.ё())
 					Else
-						ListBox8.Items.Add(Common.Texts.仕様文字列10())
+						ListBox8.Items.Add(ml.ђ())
 					End If
-					ListBox8.Items.Add(Common.Texts.仕様文字列02())
+					ListBox8.Items.Add(ml.щ())
 				End If
 			ElseIf Radio壁仕様4.Checked Then
 				If ma.mh.TutinuriKABEChk Then
-					ListBox8.Items.Add(Common.Texts.仕様文字列05())
-					ListBox8.Items.Add(Common.Texts.仕様文字列01())
+					ListBox8.Items.Add(ml.ь())
+					ListBox8.Items.Add(ml.ш())
 				Else
-					ListBox8.Items.Add(Common.Texts.仕様文字列05())
-					ListBox8.Items.Add(Common.Texts.仕様文字列02())
+					ListBox8.Items.Add(ml.ь())
+					ListBox8.Items.Add(ml.щ())
 				End If
 			ElseIf Radio壁仕様5.Checked Then
-				ListBox8.Items.Add(Common.Texts.仕様文字列06())
-				ListBox8.Items.Add(Common.Texts.仕様文字列05())
+				ListBox8.Items.Add(ml.э())
+				ListBox8.Items.Add(ml.ь())
 			End If
 		ElseIf RadioButton壁30.Checked Then
-			ListBox8.Items.Add(Common.Texts.壁倍率文字列30())
+			ListBox8.Items.Add(ml.п())
 			If Radio壁仕様1.Checked Then
-				ListBox8.Items.Add(Common.Texts.仕様文字列11())
+				ListBox8.Items.Add(ml.ѓ())
 			ElseIf Radio壁仕様2.Checked Then
-				ListBox8.Items.Add(Common.Texts.仕様文字列12())
+				ListBox8.Items.Add(ml.є())
 			ElseIf Radio壁仕様3.Checked Then
-				ListBox8.Items.Add(Common.Texts.仕様文字列05())
+				ListBox8.Items.Add(ml.ь())
 			ElseIf Radio壁仕様4.Checked Then
 				If ma.mh.TutinuriKABEChk Then
-					ListBox8.Items.Add(Common.Texts.仕様文字列05())
-					ListBox8.Items.Add(Common.Texts.仕様文字列01())
+					ListBox8.Items.Add(ml.ь())
+					ListBox8.Items.Add(ml.ш())
 				Else
-					ListBox8.Items.Add(Common.Texts.仕様文字列05())
-					ListBox8.Items.Add(Common.Texts.仕様文字列02())
+					ListBox8.Items.Add(ml.ь())
+					ListBox8.Items.Add(ml.щ())
 				End If
 			ElseIf Radio壁仕様5.Checked Then
-				ListBox8.Items.Add(Common.Texts.仕様文字列08())
-				ListBox8.Items.Add(Common.Texts.仕様文字列05())
+				ListBox8.Items.Add(ml.я())
+				ListBox8.Items.Add(ml.ь())
 			ElseIf Radio壁仕様6.Checked Then
 				If ma.mh.TutinuriKABEChk Then
-					ListBox8.Items.Add(Common.Texts.仕様文字列06())
-					ListBox8.Items.Add(Common.Texts.仕様文字列05())
-					ListBox8.Items.Add(Common.Texts.仕様文字列07())
+					ListBox8.Items.Add(ml.э())
+					ListBox8.Items.Add(ml.ь())
+					ListBox8.Items.Add(ml.ю())
 				Else
-					ListBox8.Items.Add(Common.Texts.仕様文字列06())
-					ListBox8.Items.Add(Common.Texts.仕様文字列05())
-					ListBox8.Items.Add(Common.Texts.仕様文字列02())
+					ListBox8.Items.Add(ml.э())
+					ListBox8.Items.Add(ml.ь())
+					ListBox8.Items.Add(ml.щ())
 				End If
 			ElseIf Radio壁仕様7.Checked Then
-				ListBox8.Items.Add(Common.Texts.仕様文字列06())
-				ListBox8.Items.Add(Common.Texts.仕様文字列05())
+				ListBox8.Items.Add(ml.э())
+				ListBox8.Items.Add(ml.ь())
 			End If
 		ElseIf RadioButton壁35.Checked Then
-			ListBox8.Items.Add(Common.Texts.壁倍率文字列35())
+			ListBox8.Items.Add(ml.р())
 			If Radio壁仕様1.Checked Then
 				If ma.mh.TutinuriKABEChk Then
-					ListBox8.Items.Add(Common.Texts.仕様文字列11())
-					ListBox8.Items.Add(Common.Texts.仕様文字列07())
+					ListBox8.Items.Add(ml.ѓ())
+					ListBox8.Items.Add(ml.ю())
 				Else
-					ListBox8.Items.Add(Common.Texts.仕様文字列11())
-					ListBox8.Items.Add(Common.Texts.仕様文字列02())
+					ListBox8.Items.Add(ml.ѓ())
+					ListBox8.Items.Add(ml.щ())
 				End If
 			ElseIf Radio壁仕様2.Checked Then
 				If ma.mh.TutinuriKABEChk Then
-					ListBox8.Items.Add(Common.Texts.仕様文字列12())
-					ListBox8.Items.Add(Common.Texts.仕様文字列07())
+					ListBox8.Items.Add(ml.є())
+					ListBox8.Items.Add(ml.ю())
 				Else
-					ListBox8.Items.Add(Common.Texts.仕様文字列12())
-					ListBox8.Items.Add(Common.Texts.仕様文字列02())
+					ListBox8.Items.Add(ml.є())
+					ListBox8.Items.Add(ml.щ())
 				End If
 			ElseIf Radio壁仕様3.Checked Then
 				If ma.mh.TutinuriKABEChk Then
-					ListBox8.Items.Add(Common.Texts.仕様文字列05())
-					ListBox8.Items.Add(Common.Texts.仕様文字列01())
+					ListBox8.Items.Add(ml.ь())
+					ListBox8.Items.Add(ml.ш())
 				Else
-					ListBox8.Items.Add(Common.Texts.仕様文字列05())
-					ListBox8.Items.Add(Common.Texts.仕様文字列02())
+					ListBox8.Items.Add(ml.ь())
+					ListBox8.Items.Add(ml.щ())
 				End If
 			ElseIf Radio壁仕様4.Checked Then
 				If ma.mh.TutinuriKABEChk Then
-					ListBox8.Items.Add(Common.Texts.仕様文字列08())
-					ListBox8.Items.Add(Common.Texts.仕様文字列07())
+					ListBox8.Items.Add(ml.я())
+					ListBox8.Items.Add(ml.ю())
 				Else
 					' Unlike the other TutinuriKABEChk branches, this one changes the first part
 					' as well: 08 when the flag is on, 13 when it is off.
-					ListBox8.Items.Add(Common.Texts.仕様文字列13())
-					ListBox8.Items.Add(Common.Texts.仕様文字列02())
+					ListBox8.Items.Add(ml.ѕ())
+					ListBox8.Items.Add(ml.щ())
 				End If
 			ElseIf Radio壁仕様5.Checked Then
 				If ma.mh.TutinuriKABEChk Then
-					ListBox8.Items.Add(Common.Texts.仕様文字列06())
-					ListBox8.Items.Add(Common.Texts.仕様文字列05())
-					ListBox8.Items.Add(Common.Texts.仕様文字列07())
+					ListBox8.Items.Add(ml.э())
+					ListBox8.Items.Add(ml.ь())
+					ListBox8.Items.Add(ml.ю())
 				Else
-					ListBox8.Items.Add(Common.Texts.仕様文字列06())
-					ListBox8.Items.Add(Common.Texts.仕様文字列05())
-					ListBox8.Items.Add(Common.Texts.仕様文字列02())
+					ListBox8.Items.Add(ml.э())
+					ListBox8.Items.Add(ml.ь())
+					ListBox8.Items.Add(ml.щ())
 				End If
 			ElseIf Radio壁仕様6.Checked Then
-				ListBox8.Items.Add(Common.Texts.仕様文字列06())
-				ListBox8.Items.Add(Common.Texts.仕様文字列05())
+				ListBox8.Items.Add(ml.э())
+				ListBox8.Items.Add(ml.ь())
 			ElseIf Radio壁仕様7.Checked Then
 				If ma.mh.TutinuriKABEChk Then
-					ListBox8.Items.Add(Common.Texts.仕様文字列08())
-					ListBox8.Items.Add(Common.Texts.仕様文字列05())
-					ListBox8.Items.Add(Common.Texts.仕様文字列07())
+					ListBox8.Items.Add(ml.я())
+					ListBox8.Items.Add(ml.ь())
+					ListBox8.Items.Add(ml.ю())
 				Else
-					ListBox8.Items.Add(Common.Texts.仕様文字列08())
-					ListBox8.Items.Add(Common.Texts.仕様文字列05())
-					ListBox8.Items.Add(Common.Texts.仕様文字列02())
+					ListBox8.Items.Add(ml.я())
+					ListBox8.Items.Add(ml.ь())
+					ListBox8.Items.Add(ml.щ())
 				End If
 			ElseIf Radio壁仕様8.Checked Then
-				ListBox8.Items.Add(Common.Texts.仕様文字列05())
+				ListBox8.Items.Add(ml.ь())
 			End If
 		ElseIf RadioButton壁40.Checked Then
-			ListBox8.Items.Add(Common.Texts.壁倍率文字列40())
+			ListBox8.Items.Add(ml.с())
 			If Radio壁仕様1.Checked Then
-				ListBox8.Items.Add(Common.Texts.仕様文字列14())
+				ListBox8.Items.Add(ml.і())
 			ElseIf Radio壁仕様2.Checked Then
-				ListBox8.Items.Add(Common.Texts.仕様文字列05())
+				ListBox8.Items.Add(ml.ь())
 			ElseIf Radio壁仕様3.Checked Then
 				If ma.mh.TutinuriKABEChk Then
-					ListBox8.Items.Add(Common.Texts.仕様文字列05())
-					ListBox8.Items.Add(Common.Texts.仕様文字列01())
+					ListBox8.Items.Add(ml.ь())
+					ListBox8.Items.Add(ml.ш())
 				Else
-					ListBox8.Items.Add(Common.Texts.仕様文字列05())
-					ListBox8.Items.Add(Common.Texts.仕様文字列02())
+					ListBox8.Items.Add(ml.ь())
+					ListBox8.Items.Add(ml.щ())
 				End If
 			ElseIf Radio壁仕様4.Checked Then
-				ListBox8.Items.Add(Common.Texts.仕様文字列06())
-				ListBox8.Items.Add(Common.Texts.仕様文字列05())
+				ListBox8.Items.Add(ml.э())
+				ListBox8.Items.Add(ml.ь())
 			ElseIf Radio壁仕様5.Checked Then
-				ListBox8.Items.Add(Common.Texts.仕様文字列12())
-				ListBox8.Items.Add(Common.Texts.仕様文字列05())
+				ListBox8.Items.Add(ml.є())
+				ListBox8.Items.Add(ml.ь())
 			ElseIf Radio壁仕様6.Checked Then
 				If ma.mh.TutinuriKABEChk Then
-					ListBox8.Items.Add(Common.Texts.仕様文字列06())
-					ListBox8.Items.Add(Common.Texts.仕様文字列05())
-					ListBox8.Items.Add(Common.Texts.仕様文字列07())
+					ListBox8.Items.Add(ml.э())
+					ListBox8.Items.Add(ml.ь())
+					ListBox8.Items.Add(ml.ю())
 				Else
-					ListBox8.Items.Add(Common.Texts.仕様文字列06())
-					ListBox8.Items.Add(Common.Texts.仕様文字列05())
-					ListBox8.Items.Add(Common.Texts.仕様文字列02())
+					ListBox8.Items.Add(ml.э())
+					ListBox8.Items.Add(ml.ь())
+					ListBox8.Items.Add(ml.щ())
 				End If
 			ElseIf Radio壁仕様7.Checked Then
-				ListBox8.Items.Add(Common.Texts.仕様文字列08())
-				ListBox8.Items.Add(Common.Texts.仕様文字列05())
+				ListBox8.Items.Add(ml.я())
+				ListBox8.Items.Add(ml.ь())
 			ElseIf Radio壁仕様8.Checked Then
 				If ma.mh.TutinuriKABEChk Then
-					ListBox8.Items.Add(Common.Texts.仕様文字列08())
-					ListBox8.Items.Add(Common.Texts.仕様文字列05())
-					ListBox8.Items.Add(Common.Texts.仕様文字列07())
+					ListBox8.Items.Add(ml.я())
+					ListBox8.Items.Add(ml.ь())
+					ListBox8.Items.Add(ml.ю())
 				Else
-					ListBox8.Items.Add(Common.Texts.仕様文字列08())
-					ListBox8.Items.Add(Common.Texts.仕様文字列05())
-					ListBox8.Items.Add(Common.Texts.仕様文字列02())
+					ListBox8.Items.Add(ml.я())
+					ListBox8.Items.Add(ml.ь())
+					ListBox8.Items.Add(ml.щ())
 				End If
 			End If
 		ElseIf RadioButton壁45.Checked Then
-			ListBox8.Items.Add(Common.Texts.壁倍率文字列45())
+			ListBox8.Items.Add(ml.т())
 			If Radio壁仕様1.Checked Then
 				If ma.mh.TutinuriKABEChk Then
-					ListBox8.Items.Add(Common.Texts.仕様文字列14())
-					ListBox8.Items.Add(Common.Texts.仕様文字列07())
+					ListBox8.Items.Add(ml.і())
+					ListBox8.Items.Add(ml.ю())
 				Else
-					ListBox8.Items.Add(Common.Texts.仕様文字列14())
-					ListBox8.Items.Add(Common.Texts.仕様文字列02())
+					ListBox8.Items.Add(ml.і())
+					ListBox8.Items.Add(ml.щ())
 				End If
 			ElseIf Radio壁仕様2.Checked Then
 				If ma.mh.TutinuriKABEChk Then
-					ListBox8.Items.Add(Common.Texts.仕様文字列05())
-					ListBox8.Items.Add(Common.Texts.仕様文字列01())
+					ListBox8.Items.Add(ml.ь())
+					ListBox8.Items.Add(ml.ш())
 				Else
-					ListBox8.Items.Add(Common.Texts.仕様文字列05())
-					ListBox8.Items.Add(Common.Texts.仕様文字列02())
+					ListBox8.Items.Add(ml.ь())
+					ListBox8.Items.Add(ml.щ())
 				End If
 			ElseIf Radio壁仕様3.Checked Then
-				ListBox8.Items.Add(Common.Texts.仕様文字列08())
-				ListBox8.Items.Add(Common.Texts.仕様文字列05())
+				ListBox8.Items.Add(ml.я())
+				ListBox8.Items.Add(ml.ь())
 			ElseIf Radio壁仕様4.Checked Then
-				ListBox8.Items.Add(Common.Texts.仕様文字列12())
-				ListBox8.Items.Add(Common.Texts.仕様文字列05())
+				ListBox8.Items.Add(ml.є())
+				ListBox8.Items.Add(ml.ь())
 			ElseIf Radio壁仕様5.Checked Then
 				If ma.mh.TutinuriKABEChk Then
-					ListBox8.Items.Add(Common.Texts.仕様文字列06())
-					ListBox8.Items.Add(Common.Texts.仕様文字列05())
-					ListBox8.Items.Add(Common.Texts.仕様文字列07())
+					ListBox8.Items.Add(ml.э())
+					ListBox8.Items.Add(ml.ь())
+					ListBox8.Items.Add(ml.ю())
 				Else
-					ListBox8.Items.Add(Common.Texts.仕様文字列06())
-					ListBox8.Items.Add(Common.Texts.仕様文字列05())
-					ListBox8.Items.Add(Common.Texts.仕様文字列02())
+					ListBox8.Items.Add(ml.э())
+					ListBox8.Items.Add(ml.ь())
+					ListBox8.Items.Add(ml.щ())
 				End If
 			End If
 		ElseIf RadioButton壁50.Checked Then
-			ListBox8.Items.Add(Common.Texts.壁倍率文字列50())
+			ListBox8.Items.Add(ml.у())
 			If Radio壁仕様1.Checked Then
-				ListBox8.Items.Add(Common.Texts.仕様文字列15())
+				ListBox8.Items.Add(ml.ї())
 			ElseIf Radio壁仕様2.Checked Then
-				ListBox8.Items.Add(Common.Texts.仕様文字列16())
+				ListBox8.Items.Add(ml.ј())
 			ElseIf Radio壁仕様3.Checked Then
 				If ma.mh.TutinuriKABEChk Then
-					ListBox8.Items.Add(Common.Texts.仕様文字列05())
-					ListBox8.Items.Add(Common.Texts.仕様文字列01())
+					ListBox8.Items.Add(ml.ь())
+					ListBox8.Items.Add(ml.ш())
 				Else
-					ListBox8.Items.Add(Common.Texts.仕様文字列05())
-					ListBox8.Items.Add(Common.Texts.仕様文字列02())
+					ListBox8.Items.Add(ml.ь())
+					ListBox8.Items.Add(ml.щ())
 				End If
 			ElseIf Radio壁仕様4.Checked Then
-				ListBox8.Items.Add(Common.Texts.仕様文字列11())
-				ListBox8.Items.Add(Common.Texts.仕様文字列05())
+				ListBox8.Items.Add(ml.ѓ())
+				ListBox8.Items.Add(ml.ь())
 			ElseIf Radio壁仕様5.Checked Then
-				ListBox8.Items.Add(Common.Texts.仕様文字列12())
-				ListBox8.Items.Add(Common.Texts.仕様文字列05())
+				ListBox8.Items.Add(ml.є())
+				ListBox8.Items.Add(ml.ь())
 			ElseIf Radio壁仕様6.Checked Then
 				If ma.mh.TutinuriKABEChk Then
-					ListBox8.Items.Add(Common.Texts.仕様文字列08())
-					ListBox8.Items.Add(Common.Texts.仕様文字列05())
-					ListBox8.Items.Add(Common.Texts.仕様文字列07())
+					ListBox8.Items.Add(ml.я())
+					ListBox8.Items.Add(ml.ь())
+					ListBox8.Items.Add(ml.ю())
 				Else
-					ListBox8.Items.Add(Common.Texts.仕様文字列08())
-					ListBox8.Items.Add(Common.Texts.仕様文字列05())
-					ListBox8.Items.Add(Common.Texts.仕様文字列02())
+					ListBox8.Items.Add(ml.я())
+					ListBox8.Items.Add(ml.ь())
+					ListBox8.Items.Add(ml.щ())
 				End If
 			ElseIf Radio壁仕様7.Checked Then
-				ListBox8.Items.Add(Common.Texts.仕様文字列08())
-				ListBox8.Items.Add(Common.Texts.仕様文字列05())
+				ListBox8.Items.Add(ml.я())
+				ListBox8.Items.Add(ml.ь())
 			ElseIf Radio壁仕様8.Checked Then
-				ListBox8.Items.Add(Common.Texts.仕様文字列14())
-				ListBox8.Items.Add(Common.Texts.仕様文字列05())
+				ListBox8.Items.Add(ml.і())
+				ListBox8.Items.Add(ml.ь())
 			End If
 		End If
 		' This search must stay after every Add. FindString matches a case-insensitive prefix of
 		' any item, so the brace direction group is enabled only when some listed item starts with
 		' the search text.
-		idx = ListBox8.FindString(Common.Texts.筋かい検索文字列())
+		idx = ListBox8.FindString(ml.筋かい検索文字列())
 		If idx = -1 Then
 			Group筋かい方向.Enabled = False
 		Else

@@ -13,7 +13,7 @@ Partial Public Class zokuseihensyu
     ''' <summary>
     ''' Lists the strength and part quantities of the wall specification coded in
     ''' SutiNyurokuData(5), and enables the brace-direction group only when a listed line starts
-    ''' with Whj.F筋.
+    ''' with ml.筋かい検索文字列.
     ''' </summary>
     Private Sub KabeSiyoHyoji()
         Dim k1 As Single
@@ -51,34 +51,34 @@ Partial Public Class zokuseihensyu
             End If
             If wOshikiri = 0 Then
                 If (maincad.Radio軸組工法.Checked = True) Then
-                    ListBox8.Items.Add(Whj.プ強 & Format(k1, Whj.KB) & Whj.寸)
+                    ListBox8.Items.Add(ml.ф & Format(k1, ml.kfa) & ml.pjn)
                 Else
-                    ListBox8.Items.Add(Whj.プ強 & Format(k1, Whj.KB))
+                    ListBox8.Items.Add(ml.ф & Format(k1, ml.kfa))
                 End If
             Else
                 ' The second value is shown only for the 軸組 method; the other method always lists
                 ' the strength alone.
                 If (maincad.Radio軸組工法.Checked = True) Then
-                    ListBox8.Items.Add(Whj.プ強 & Format(k1, Whj.KB) & Whj.寸 & Format(wOshikiri, Whj.KB))
+                    ListBox8.Items.Add(ml.ф & Format(k1, ml.kfa) & ml.pjn & Format(wOshikiri, ml.kfa))
                 Else
-                    ListBox8.Items.Add(Whj.プ強 & Format(k1, Whj.KB))
+                    ListBox8.Items.Add(ml.ф & Format(k1, ml.kfa))
                 End If
             End If
 
             ' Empty quantity columns are skipped, so the list holds one to four lines.
             If Not KabeYoso(k2, 0) = "" Then
-                ListBox8.Items.Add(Whj.個所単位数量 & KabeYoso(k2, 0))
+                ListBox8.Items.Add(ml.ц & KabeYoso(k2, 0))
             End If
             If Not KabeYoso(k2, 1) = "" Then
-                ListBox8.Items.Add(Whj.個所単位数量 & KabeYoso(k2, 1))
+                ListBox8.Items.Add(ml.ц & KabeYoso(k2, 1))
             End If
             If Not KabeYoso(k2, 2) = "" Then
-                ListBox8.Items.Add(Whj.個所単位数量 & KabeYoso(k2, 2))
+                ListBox8.Items.Add(ml.ц & KabeYoso(k2, 2))
             End If
 
         End If
         ' FindString matches by prefix without regard to case and returns −1 when no line matches.
-        k3 = ListBox8.FindString(Whj.F筋)
+        k3 = ListBox8.FindString(ml.筋かい検索文字列)
 
         If k3 = -1 Then
             Group筋かい方向.Enabled = False
@@ -96,34 +96,34 @@ Partial Public Class zokuseihensyu
         ' タイトル(見出し)
         ListBox8.Items.Clear()
         If RadioButton壁05.Checked = True Then
-            ListBox8.Items.Add(Whj.F03)
+            ListBox8.Items.Add(ml.к)
             ListBox8.Items.Add(WakuKabeSiyoList(0))
         ElseIf RadioButton壁10.Checked = True Then
-            ListBox8.Items.Add(Whj.F04)
+            ListBox8.Items.Add(ml.л)
             ListBox8.Items.Add(WakuKabeSiyoList(1))
         ElseIf RadioButton壁15.Checked = True Then
-            ListBox8.Items.Add(Whj.F05)
+            ListBox8.Items.Add(ml.м)
             ListBox8.Items.Add(WakuKabeSiyoList(2))
         ElseIf RadioButton壁20.Checked = True Then
-            ListBox8.Items.Add(Whj.F06)
+            ListBox8.Items.Add(ml.н)
             ListBox8.Items.Add(WakuKabeSiyoList(3))
         ElseIf RadioButton壁25.Checked = True Then
-            ListBox8.Items.Add(Whj.F07)
+            ListBox8.Items.Add(ml.о)
             ListBox8.Items.Add(WakuKabeSiyoList(4))
         ElseIf RadioButton壁30.Checked = True Then
-            ListBox8.Items.Add(Whj.F08)
+            ListBox8.Items.Add(ml.п)
             ListBox8.Items.Add(WakuKabeSiyoList(5))
         ElseIf RadioButton壁35.Checked = True Then
-            ListBox8.Items.Add(Whj.F09)
+            ListBox8.Items.Add(ml.р)
             ListBox8.Items.Add(WakuKabeSiyoList(6))
         ElseIf RadioButton壁40.Checked = True Then
-            ListBox8.Items.Add(Whj.F10)
+            ListBox8.Items.Add(ml.с)
             ListBox8.Items.Add(WakuKabeSiyoList(7))
         ElseIf RadioButton壁45.Checked = True Then
-            ListBox8.Items.Add(Whj.F11)
+            ListBox8.Items.Add(ml.т)
             ListBox8.Items.Add(WakuKabeSiyoList(8))
         ElseIf RadioButton壁50.Checked = True Then
-            ListBox8.Items.Add(Whj.F12)
+            ListBox8.Items.Add(ml.у)
             ListBox8.Items.Add(WakuKabeSiyoList(9))
         End If
         ListBox8.Visible = True
@@ -154,158 +154,158 @@ Partial Public Class zokuseihensyu
 
         ' Codes other than those below 5, 5 and 53 still read k4 but list nothing.
         If k2 < 5 Then
-            ListBox8.Items.Add(Whj.F24 & Format(k4, Whj.KB))
+            ListBox8.Items.Add(ml.F24 & Format(k4, ml.kfa))
             If MenZaiSeino(k2, 0) = "" Then
-                ListBox8.Items.Add(Whj.F25)
+                ListBox8.Items.Add(ml.F25)
             Else
-                ListBox8.Items.Add(Whj.F26 & MenZaiSeino(k2, 0))
+                ListBox8.Items.Add(ml.F26 & MenZaiSeino(k2, 0))
             End If
         ElseIf k2 = 5 Then
-            ListBox8.Items.Add(Whj.F24 & Format(k4, Whj.KB))
+            ListBox8.Items.Add(ml.F24 & Format(k4, ml.kfa))
 
-            ' Pairings: F27 uses rows 0 and 2, F28 and F29 rows 0 and 3, F30 rows 1 and 2, F31
-            ' rows 1 and 3, F32 rows 1 and 4. An empty entry shows F25 so the list keeps two
-            ' lines, and a name matching none lists the strength alone.
-            If MenZaiSeino(5, 0) = Whj.F27 Then
+            ' Pairings, as in zokuseihensyu.3.vb: з uses rows 0 and 2, и rows 0 and 3, й rows 0
+            ' and 4, Ќ rows 1 and 2, Њ rows 1 and 3, Ј rows 1 and 4. An empty entry shows F25 so
+            ' the list keeps two lines, and a name matching none lists the strength alone.
+            If MenZaiSeino(5, 0) = ml.з Then
                 If MenZaiSeino(0, 0) = "" Then
-                    ListBox8.Items.Add(Whj.F25)
+                    ListBox8.Items.Add(ml.F25)
                 Else
-                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(0, 0))
+                    ListBox8.Items.Add(ml.F26 & MenZaiSeino(0, 0))
                 End If
                 If MenZaiSeino(2, 0) = "" Then
-                    ListBox8.Items.Add(Whj.F25)
+                    ListBox8.Items.Add(ml.F25)
                 Else
-                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(2, 0))
+                    ListBox8.Items.Add(ml.F26 & MenZaiSeino(2, 0))
                 End If
-            ElseIf MenZaiSeino(5, 0) = Whj.F28 Then
+            ElseIf MenZaiSeino(5, 0) = ml.и Then
                 If MenZaiSeino(0, 0) = "" Then
-                    ListBox8.Items.Add(Whj.F25)
+                    ListBox8.Items.Add(ml.F25)
                 Else
-                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(0, 0))
+                    ListBox8.Items.Add(ml.F26 & MenZaiSeino(0, 0))
                 End If
                 If MenZaiSeino(3, 0) = "" Then
-                    ListBox8.Items.Add(Whj.F25)
+                    ListBox8.Items.Add(ml.F25)
                 Else
-                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(3, 0))
+                    ListBox8.Items.Add(ml.F26 & MenZaiSeino(3, 0))
                 End If
-            ElseIf MenZaiSeino(5, 0) = Whj.F29 Then
+            ElseIf MenZaiSeino(5, 0) = ml.й Then
                 If MenZaiSeino(0, 0) = "" Then
-                    ListBox8.Items.Add(Whj.F25)
+                    ListBox8.Items.Add(ml.F25)
                 Else
-                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(0, 0))
-                End If
-                If MenZaiSeino(3, 0) = "" Then
-                    ListBox8.Items.Add(Whj.F25)
-                Else
-                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(3, 0))
-                End If
-            ElseIf MenZaiSeino(5, 0) = Whj.F30 Then
-                If MenZaiSeino(1, 0) = "" Then
-                    ListBox8.Items.Add(Whj.F25)
-                Else
-                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(1, 0))
-                End If
-                If MenZaiSeino(2, 0) = "" Then
-                    ListBox8.Items.Add(Whj.F25)
-                Else
-                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(2, 0))
-                End If
-            ElseIf MenZaiSeino(5, 0) = Whj.F31 Then
-                If MenZaiSeino(1, 0) = "" Then
-                    ListBox8.Items.Add(Whj.F25)
-                Else
-                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(1, 0))
-
-                End If
-                If MenZaiSeino(3, 0) = "" Then
-                    ListBox8.Items.Add(Whj.F25)
-                Else
-                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(3, 0))
-
-                End If
-            ElseIf MenZaiSeino(5, 0) = Whj.F32 Then
-                If MenZaiSeino(1, 0) = "" Then
-                    ListBox8.Items.Add(Whj.F25)
-                Else
-                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(1, 0))
+                    ListBox8.Items.Add(ml.F26 & MenZaiSeino(0, 0))
                 End If
                 If MenZaiSeino(4, 0) = "" Then
-                    ListBox8.Items.Add(Whj.F25)
+                    ListBox8.Items.Add(ml.F25)
                 Else
-                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(4, 0))
+                    ListBox8.Items.Add(ml.F26 & MenZaiSeino(4, 0))
+                End If
+            ElseIf MenZaiSeino(5, 0) = ml.Ќ Then
+                If MenZaiSeino(1, 0) = "" Then
+                    ListBox8.Items.Add(ml.F25)
+                Else
+                    ListBox8.Items.Add(ml.F26 & MenZaiSeino(1, 0))
+                End If
+                If MenZaiSeino(2, 0) = "" Then
+                    ListBox8.Items.Add(ml.F25)
+                Else
+                    ListBox8.Items.Add(ml.F26 & MenZaiSeino(2, 0))
+                End If
+            ElseIf MenZaiSeino(5, 0) = ml.Њ Then
+                If MenZaiSeino(1, 0) = "" Then
+                    ListBox8.Items.Add(ml.F25)
+                Else
+                    ListBox8.Items.Add(ml.F26 & MenZaiSeino(1, 0))
+
+                End If
+                If MenZaiSeino(3, 0) = "" Then
+                    ListBox8.Items.Add(ml.F25)
+                Else
+                    ListBox8.Items.Add(ml.F26 & MenZaiSeino(3, 0))
+
+                End If
+            ElseIf MenZaiSeino(5, 0) = ml.Ј Then
+                If MenZaiSeino(1, 0) = "" Then
+                    ListBox8.Items.Add(ml.F25)
+                Else
+                    ListBox8.Items.Add(ml.F26 & MenZaiSeino(1, 0))
+                End If
+                If MenZaiSeino(4, 0) = "" Then
+                    ListBox8.Items.Add(ml.F25)
+                Else
+                    ListBox8.Items.Add(ml.F26 & MenZaiSeino(4, 0))
                 End If
             End If
         ElseIf k2 = 53 Then
-            ListBox8.Items.Add(Whj.F24 & Format(k4, Whj.KB))
+            ListBox8.Items.Add(ml.F24 & Format(k4, ml.kfa))
 
             ' Same pairings as for code 5, read from row 6.
-            If MenZaiSeino(6, 0) = Whj.F27 Then
+            If MenZaiSeino(6, 0) = ml.з Then
                 If MenZaiSeino(0, 0) = "" Then
-                    ListBox8.Items.Add(Whj.F25)
+                    ListBox8.Items.Add(ml.F25)
                 Else
-                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(0, 0))
+                    ListBox8.Items.Add(ml.F26 & MenZaiSeino(0, 0))
                 End If
                 If MenZaiSeino(2, 0) = "" Then
-                    ListBox8.Items.Add(Whj.F25)
+                    ListBox8.Items.Add(ml.F25)
                 Else
-                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(2, 0))
+                    ListBox8.Items.Add(ml.F26 & MenZaiSeino(2, 0))
                 End If
-            ElseIf MenZaiSeino(6, 0) = Whj.F28 Then
+            ElseIf MenZaiSeino(6, 0) = ml.и Then
                 If MenZaiSeino(0, 0) = "" Then
-                    ListBox8.Items.Add(Whj.F25)
+                    ListBox8.Items.Add(ml.F25)
                 Else
-                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(0, 0))
+                    ListBox8.Items.Add(ml.F26 & MenZaiSeino(0, 0))
                 End If
                 If MenZaiSeino(3, 0) = "" Then
-                    ListBox8.Items.Add(Whj.F25)
+                    ListBox8.Items.Add(ml.F25)
                 Else
-                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(3, 0))
+                    ListBox8.Items.Add(ml.F26 & MenZaiSeino(3, 0))
                 End If
-            ElseIf MenZaiSeino(6, 0) = Whj.F29 Then
+            ElseIf MenZaiSeino(6, 0) = ml.й Then
                 If MenZaiSeino(0, 0) = "" Then
-                    ListBox8.Items.Add(Whj.F25)
+                    ListBox8.Items.Add(ml.F25)
                 Else
-                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(0, 0))
-                End If
-                If MenZaiSeino(3, 0) = "" Then
-                    ListBox8.Items.Add(Whj.F25)
-                Else
-                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(3, 0))
-                End If
-            ElseIf MenZaiSeino(6, 0) = Whj.F30 Then
-                If MenZaiSeino(1, 0) = "" Then
-                    ListBox8.Items.Add(Whj.F25)
-                Else
-                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(1, 0))
-                End If
-                If MenZaiSeino(2, 0) = "" Then
-                    ListBox8.Items.Add(Whj.F25)
-                Else
-                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(2, 0))
-                End If
-            ElseIf MenZaiSeino(6, 0) = Whj.F31 Then
-                If MenZaiSeino(1, 0) = "" Then
-                    ListBox8.Items.Add(Whj.F25)
-                Else
-                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(1, 0))
-
-                End If
-                If MenZaiSeino(3, 0) = "" Then
-                    ListBox8.Items.Add(Whj.F25)
-                Else
-                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(3, 0))
-
-                End If
-            ElseIf MenZaiSeino(6, 0) = Whj.F32 Then
-                If MenZaiSeino(1, 0) = "" Then
-                    ListBox8.Items.Add(Whj.F25)
-                Else
-                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(1, 0))
+                    ListBox8.Items.Add(ml.F26 & MenZaiSeino(0, 0))
                 End If
                 If MenZaiSeino(4, 0) = "" Then
-                    ListBox8.Items.Add(Whj.F25)
+                    ListBox8.Items.Add(ml.F25)
                 Else
-                    ListBox8.Items.Add(Whj.F26 & MenZaiSeino(4, 0))
+                    ListBox8.Items.Add(ml.F26 & MenZaiSeino(4, 0))
+                End If
+            ElseIf MenZaiSeino(6, 0) = ml.Ќ Then
+                If MenZaiSeino(1, 0) = "" Then
+                    ListBox8.Items.Add(ml.F25)
+                Else
+                    ListBox8.Items.Add(ml.F26 & MenZaiSeino(1, 0))
+                End If
+                If MenZaiSeino(2, 0) = "" Then
+                    ListBox8.Items.Add(ml.F25)
+                Else
+                    ListBox8.Items.Add(ml.F26 & MenZaiSeino(2, 0))
+                End If
+            ElseIf MenZaiSeino(6, 0) = ml.Њ Then
+                If MenZaiSeino(1, 0) = "" Then
+                    ListBox8.Items.Add(ml.F25)
+                Else
+                    ListBox8.Items.Add(ml.F26 & MenZaiSeino(1, 0))
+
+                End If
+                If MenZaiSeino(3, 0) = "" Then
+                    ListBox8.Items.Add(ml.F25)
+                Else
+                    ListBox8.Items.Add(ml.F26 & MenZaiSeino(3, 0))
+
+                End If
+            ElseIf MenZaiSeino(6, 0) = ml.Ј Then
+                If MenZaiSeino(1, 0) = "" Then
+                    ListBox8.Items.Add(ml.F25)
+                Else
+                    ListBox8.Items.Add(ml.F26 & MenZaiSeino(1, 0))
+                End If
+                If MenZaiSeino(4, 0) = "" Then
+                    ListBox8.Items.Add(ml.F25)
+                Else
+                    ListBox8.Items.Add(ml.F26 & MenZaiSeino(4, 0))
                 End If
             End If
         End If
@@ -409,16 +409,16 @@ Partial Public Class zokuseihensyu
         ' For a tpi outside 0 to 5 no branch matches and Hs stays Nothing, which the & operator
         ' joins as empty text.
         If tpi = 0 Or tpi = 3 Then
-            Hs(0) = Whj.甲 : Hs(1) = Whj.夫 : Hs(2) = Whj.梁 : Hs(3) = Whj.雨
+            Hs(0) = ml.甲 : Hs(1) = ml.夫 : Hs(2) = ml.梁 : Hs(3) = ml.雨
         ElseIf tpi = 1 Or tpi = 4 Then
-            Hs(0) = Whj.注 : Hs(1) = Whj.防 : Hs(2) = Whj.鉄 : Hs(3) = Whj.火
+            Hs(0) = ml.注 : Hs(1) = ml.防 : Hs(2) = ml.鉄 : Hs(3) = ml.火
         ElseIf tpi = 2 Or tpi = 5 Then
-            Hs(0) = Whj.外 : Hs(1) = Whj.屋 : Hs(2) = Whj.区 : Hs(3) = Whj.そ
+            Hs(0) = ml.外 : Hs(1) = ml.屋 : Hs(2) = ml.区 : Hs(3) = ml.そ
         End If
 
         ' Hs(3) leads the text and Hs(0) to Hs(2) follow H02 to H04, so the order of Hs is not the
         ' order of display.
-        Label情報.Text = Hs(3) & Whj.HSep & Whj.H01 & Whj.HSep & Whj.H02 & Hs(0) & Whj.HSep & Whj.H03 & Hs(1) & Whj.HSep & Whj.H04 & Hs(2) & Whj.HSep & Whj.H05
+        Label情報.Text = Hs(3) & ml.HSep & ml.H01 & ml.HSep & ml.H02 & Hs(0) & ml.HSep & ml.H03 & Hs(1) & ml.HSep & ml.H04 & Hs(2) & ml.HSep & ml.H05
 
     End Sub
 

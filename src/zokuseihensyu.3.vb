@@ -33,14 +33,14 @@ Partial Public Class zokuseihensyu
         Next
         Text回転角度.Text = ""
         Text任意軸名.Text = ""
-        Text斜め軸増減.Text = җ()
+        Text斜め軸増減.Text = ml.җ()
 
         Label通り芯元.Text = ""
 
         ' jzp keeps the reference-point code as it was before this load. The wall branches below
         ' may overwrite Kijunten to fit the element's direction, but the numeric-input layouts
         ' restore their radio choice from jzp, so this copy must be taken before any branch runs.
-        jzp = Kijunten
+        設定軸名記憶 = Kijunten
         ListBox8.Width = 200
         ' The rotation-angle inputs are enabled only when SutiNyurokuData(20) is 1.
         If SutiNyurokuData(20) = 1 Then
@@ -93,16 +93,16 @@ Partial Public Class zokuseihensyu
         If WorkStyle = 35 Then Timer1.Enabled = False
         If WorkStyle = 112 Then Timer1.Enabled = False
         If ZokuseiHensyuChk = 1 Then Timer1.Enabled = False
-        TextＸ方向長.Text = җ()
-        TextＹ方向長.Text = җ()
-        TextＸ座標基準.Text = җ()
-        TextＹ座標基準.Text = җ()
-        Text斜め軸長.Text = җ()
-        TextＸ座標オフセット.Text = җ()
-        TextＹ座標オフセット.Text = җ()
-        TextＸ方向増減.Text = җ()
-        TextＹ方向増減.Text = җ()
-        Text斜め軸増減.Text = җ()
+        TextＸ方向長.Text = ml.җ()
+        TextＹ方向長.Text = ml.җ()
+        TextＸ座標基準.Text = ml.җ()
+        TextＹ座標基準.Text = ml.җ()
+        Text斜め軸長.Text = ml.җ()
+        TextＸ座標オフセット.Text = ml.җ()
+        TextＹ座標オフセット.Text = ml.җ()
+        TextＸ方向増減.Text = ml.җ()
+        TextＹ方向増減.Text = ml.җ()
+        Text斜め軸増減.Text = ml.җ()
         ' For quasi-walls 1 to 5, an empty name only disables the button. A named entry does not
         ' re-enable it, so the enabled state otherwise stays as the designer or an earlier load
         ' left it.
@@ -140,43 +140,43 @@ Partial Public Class zokuseihensyu
         ' which pair must both have a positive value in column 1: (0,2), (0,3), (0,4), (1,2),
         ' (1,3) or (1,4). Val returns 0 for non-numeric text, so a missing value disables the
         ' button. A key matching none of the six leaves the tooltip and enabled state untouched.
-        If MenZaiSeino(5, 0) = з() Then
-            ToolTip1.SetToolTip(RadioButton準壁6, kju())
+        If MenZaiSeino(5, 0) = ml.з() Then
+            ToolTip1.SetToolTip(RadioButton準壁6, ml.kju())
             If Val(MenZaiSeino(0, 1)) > 0 And Val(MenZaiSeino(2, 1)) > 0 Then
                 RadioButton準壁6.Enabled = True
             Else
                 RadioButton準壁6.Enabled = False
             End If
-        ElseIf MenZaiSeino(5, 0) = и() Then
-            ToolTip1.SetToolTip(RadioButton準壁6, kjv())
+        ElseIf MenZaiSeino(5, 0) = ml.и() Then
+            ToolTip1.SetToolTip(RadioButton準壁6, ml.kjv())
             If Val(MenZaiSeino(0, 1)) > 0 And Val(MenZaiSeino(3, 1)) > 0 Then
                 RadioButton準壁6.Enabled = True
             Else
                 RadioButton準壁6.Enabled = False
             End If
-        ElseIf MenZaiSeino(5, 0) = й() Then
-            ToolTip1.SetToolTip(RadioButton準壁6, kjw())
+        ElseIf MenZaiSeino(5, 0) = ml.й() Then
+            ToolTip1.SetToolTip(RadioButton準壁6, ml.kjw())
             If Val(MenZaiSeino(0, 1)) > 0 And Val(MenZaiSeino(4, 1)) > 0 Then
                 RadioButton準壁6.Enabled = True
             Else
                 RadioButton準壁6.Enabled = False
             End If
-        ElseIf MenZaiSeino(5, 0) = Ќ() Then
-            ToolTip1.SetToolTip(RadioButton準壁6, kjx())
+        ElseIf MenZaiSeino(5, 0) = ml.Ќ() Then
+            ToolTip1.SetToolTip(RadioButton準壁6, ml.kjx())
             If Val(MenZaiSeino(1, 1)) > 0 And Val(MenZaiSeino(2, 1)) > 0 Then
                 RadioButton準壁6.Enabled = True
             Else
                 RadioButton準壁6.Enabled = False
             End If
-        ElseIf MenZaiSeino(5, 0) = Њ() Then
-            ToolTip1.SetToolTip(RadioButton準壁6, kjy())
+        ElseIf MenZaiSeino(5, 0) = ml.Њ() Then
+            ToolTip1.SetToolTip(RadioButton準壁6, ml.kjy())
             If Val(MenZaiSeino(1, 1)) > 0 And Val(MenZaiSeino(3, 1)) > 0 Then
                 RadioButton準壁6.Enabled = True
             Else
                 RadioButton準壁6.Enabled = False
             End If
-        ElseIf MenZaiSeino(5, 0) = Ј() Then
-            ToolTip1.SetToolTip(RadioButton準壁6, kjz())
+        ElseIf MenZaiSeino(5, 0) = ml.Ј() Then
+            ToolTip1.SetToolTip(RadioButton準壁6, ml.kjz())
             If Val(MenZaiSeino(1, 1)) > 0 And Val(MenZaiSeino(4, 1)) > 0 Then
                 RadioButton準壁6.Enabled = True
             Else
@@ -184,43 +184,43 @@ Partial Public Class zokuseihensyu
             End If
         End If
         ' Quasi-wall 7 follows the same six pair rules, keyed on MenZaiSeino(6, 0).
-        If MenZaiSeino(6, 0) = з() Then
-            ToolTip1.SetToolTip(RadioButton準壁7, kju())
+        If MenZaiSeino(6, 0) = ml.з() Then
+            ToolTip1.SetToolTip(RadioButton準壁7, ml.kju())
             If Val(MenZaiSeino(0, 1)) > 0 And Val(MenZaiSeino(2, 1)) > 0 Then
                 RadioButton準壁7.Enabled = True
             Else
                 RadioButton準壁7.Enabled = False
             End If
-        ElseIf MenZaiSeino(6, 0) = и() Then
-            ToolTip1.SetToolTip(RadioButton準壁7, kjv())
+        ElseIf MenZaiSeino(6, 0) = ml.и() Then
+            ToolTip1.SetToolTip(RadioButton準壁7, ml.kjv())
             If Val(MenZaiSeino(0, 1)) > 0 And Val(MenZaiSeino(3, 1)) > 0 Then
                 RadioButton準壁7.Enabled = True
             Else
                 RadioButton準壁7.Enabled = False
             End If
-        ElseIf MenZaiSeino(6, 0) = й() Then
-            ToolTip1.SetToolTip(RadioButton準壁7, kjw())
+        ElseIf MenZaiSeino(6, 0) = ml.й() Then
+            ToolTip1.SetToolTip(RadioButton準壁7, ml.kjw())
             If Val(MenZaiSeino(0, 1)) > 0 And Val(MenZaiSeino(4, 1)) > 0 Then
                 RadioButton準壁7.Enabled = True
             Else
                 RadioButton準壁7.Enabled = False
             End If
-        ElseIf MenZaiSeino(6, 0) = Ќ() Then
-            ToolTip1.SetToolTip(RadioButton準壁7, kjx())
+        ElseIf MenZaiSeino(6, 0) = ml.Ќ() Then
+            ToolTip1.SetToolTip(RadioButton準壁7, ml.kjx())
             If Val(MenZaiSeino(1, 1)) > 0 And Val(MenZaiSeino(2, 1)) > 0 Then
                 RadioButton準壁7.Enabled = True
             Else
                 RadioButton準壁7.Enabled = False
             End If
-        ElseIf MenZaiSeino(6, 0) = Њ() Then
-            ToolTip1.SetToolTip(RadioButton準壁7, kjy())
+        ElseIf MenZaiSeino(6, 0) = ml.Њ() Then
+            ToolTip1.SetToolTip(RadioButton準壁7, ml.kjy())
             If Val(MenZaiSeino(1, 1)) > 0 And Val(MenZaiSeino(3, 1)) > 0 Then
                 RadioButton準壁7.Enabled = True
             Else
                 RadioButton準壁7.Enabled = False
             End If
-        ElseIf MenZaiSeino(6, 0) = Ј() Then
-            ToolTip1.SetToolTip(RadioButton準壁7, kjz())
+        ElseIf MenZaiSeino(6, 0) = ml.Ј() Then
+            ToolTip1.SetToolTip(RadioButton準壁7, ml.kjz())
             If Val(MenZaiSeino(1, 1)) > 0 And Val(MenZaiSeino(4, 1)) > 0 Then
                 RadioButton準壁7.Enabled = True
             Else
@@ -242,7 +242,7 @@ Partial Public Class zokuseihensyu
                 Me.Top = KoFormSettei(1, 1)
             End If
 
-            X()
+            特殊壁表示設定()
             TextBox1.Text = ""
             TextBox1.Visible = False
             Label1.Visible = False
@@ -291,7 +291,7 @@ Partial Public Class zokuseihensyu
                         RadioButton特殊壁.Checked = True
                         RadioButton特殊壁.Visible = True
                         TextBox1.Visible = True
-                        TextBox1.Text = Format(CadData(WWorkLine, 9), kfa())
+                        TextBox1.Text = Format(CadData(WWorkLine, 9), ml.kfa())
                         Label1.Visible = True
                         ' Bracing codes in column 11 pair up: 1 and 2 both mean Radio筋かい30, 4 and
                         ' 5 Radio筋かい45, 7 and 8 Radio筋かい90. Codes 3, 6 and 9 select the 302, 452
@@ -581,10 +581,10 @@ Partial Public Class zokuseihensyu
                     Group回転.Visible = True
                     Group回転.Left = 6
                     Group回転.Top = 286
-                    Me.Text = kka()
+                    Me.Text = ml.kka()
                     Panel1.Visible = True
-                    Button設定.Text = kkb()
-                    Group基準座標.Text = kkc()
+                    Button設定.Text = ml.kkb()
+                    Group基準座標.Text = ml.kkc()
                     RadioButton特殊壁.Visible = False
                     TextBox1.Visible = False
                     Label1.Visible = False
@@ -675,17 +675,17 @@ Partial Public Class zokuseihensyu
                     ' A stored length of 0 falls back to two grid spans, so a GRID of 500 would
                     ' show 1000.
                     If SutiNyurokuData(3) = 0 Then
-                        TextＸ方向長.Text = Format(GRID * 2, җ())
+                        TextＸ方向長.Text = Format(GRID * 2, ml.җ())
                     Else
-                        TextＸ方向長.Text = Format(SutiNyurokuData(3), җ())
+                        TextＸ方向長.Text = Format(SutiNyurokuData(3), ml.җ())
                     End If
                     If SutiNyurokuData(4) = 0 Then
-                        TextＹ方向長.Text = Format(GRID * 2, җ())
+                        TextＹ方向長.Text = Format(GRID * 2, ml.җ())
                     Else
-                        TextＹ方向長.Text = Format(SutiNyurokuData(4), җ())
+                        TextＹ方向長.Text = Format(SutiNyurokuData(4), ml.җ())
                     End If
-                    TextＸ方向増減.Text = Format(SutiNyurokuData(21), җ())
-                    TextＹ方向増減.Text = Format(SutiNyurokuData(22), җ())
+                    TextＸ方向増減.Text = Format(SutiNyurokuData(21), ml.җ())
+                    TextＹ方向増減.Text = Format(SutiNyurokuData(22), ml.җ())
                     Text回転角度.Text = HooiKaiten
                     ' The centre-middle reference point is not offered in this numeric-input
                     ' layout.
@@ -695,13 +695,13 @@ Partial Public Class zokuseihensyu
                     ' The saved reference point is restored only when it fits the direction: 3 or
                     ' 4 for X, 1 or 2 for Y. Any other jzp leaves the radio choice alone.
                     If RadioButtonＸ方向.Checked = True Then
-                        If jzp = 3 Or jzp = 4 Then
-                            If jzp = 3 Then Radio基準ＬＭ.Checked = True
-                            If jzp = 4 Then Radio基準ＲＭ.Checked = True
+                        If 設定軸名記憶 = 3 Or 設定軸名記憶 = 4 Then
+                            If 設定軸名記憶 = 3 Then Radio基準ＬＭ.Checked = True
+                            If 設定軸名記憶 = 4 Then Radio基準ＲＭ.Checked = True
                         End If
                     ElseIf RadioButtonＹ方向.Checked = True Then
-                        If jzp = 1 Then Radio基準ＣＵ.Checked = True
-                        If jzp = 2 Then Radio基準ＣＤ.Checked = True
+                        If 設定軸名記憶 = 1 Then Radio基準ＣＵ.Checked = True
+                        If 設定軸名記憶 = 2 Then Radio基準ＣＤ.Checked = True
                     End If
                 End If
             End If
@@ -731,9 +731,9 @@ Partial Public Class zokuseihensyu
             If SutiNyurokuData(5) < 10 Then
                 If TutiKABEBairituChk = False Then
                     If maincad.Radio軸組工法.Checked = True Then
-                        JikugumiSiyoList()
+                        壁仕様リスト表示()
                     Else
-                        Y()
+                        WakuKabeSiyoHyoji()
                     End If
                 Else
                     ListBox8.Items.Clear()
@@ -743,7 +743,7 @@ Partial Public Class zokuseihensyu
                 ListBox8.Items.Clear()
                 ListBox8.Visible = False
             Else
-                TokusyuKabeList()
+                KabeSiyoHyoji()
             End If
             ' This final check runs after every wall layout, so for the frame-wall method the
             ' bracing-direction and floor-height groups end hidden whatever the branches above
@@ -804,16 +804,16 @@ Partial Public Class zokuseihensyu
             ' next; without it the list would show blank rows.
             Combo部屋名.DrawMode = DrawMode.OwnerDrawFixed
             Combo部屋名.ItemHeight = 15
-            AddHandler Combo部屋名.DrawItem, AddressOf Combo部屋名_DrawItem
+            AddHandler Combo部屋名.DrawItem, AddressOf コンボボックス描画
             Combo部屋名.Items.Clear()
             ' Dir returns an empty string when the room-name file does not exist. In that case the
             ' list stays empty and only the current name is shown. Each line of the file becomes
             ' one item, blank lines included.
-            If Dir(KihonFolder & ұ()) = "" Then
+            If Dir(KihonFolder & ml.ұ()) = "" Then
             Else
                 Dim filen As Integer
                 filen = FreeFile()
-                FileOpen(filen, KihonFolder & ұ(), OpenMode.Input)
+                FileOpen(filen, KihonFolder & ml.ұ(), OpenMode.Input)
                 Do Until EOF(filen)
                     Combo部屋名.Items.Add(LineInput(filen))
                 Loop
@@ -851,9 +851,9 @@ Partial Public Class zokuseihensyu
                 Group帖数.Top = 6
                 Button設定.Top = 311
                 Button終了.Top = 311
-                Me.Text = kkd()
-                Button設定.Text = kkb()
-                Group基準座標.Text = kkc()
+                Me.Text = ml.kkd()
+                Button設定.Text = ml.kkb()
+                Group基準座標.Text = ml.kkc()
                 ' In WorkStyle 35, the room name from SutiNyurokuData(9) replaces the Situmei set
                 ' above.
                 Combo部屋名.Text = SutiNyurokuData(9)
@@ -863,10 +863,10 @@ Partial Public Class zokuseihensyu
                 WWyy2 = 0
                 TextＸ座標オフセット.Visible = False
                 TextＹ座標オフセット.Visible = False
-                TextＸ方向長.Text = Format(SutiNyurokuData(7), җ())
-                TextＹ方向長.Text = Format(SutiNyurokuData(8), җ())
-                TextＸ方向増減.Text = Format(SutiNyurokuData(21), җ())
-                TextＹ方向増減.Text = Format(SutiNyurokuData(22), җ())
+                TextＸ方向長.Text = Format(SutiNyurokuData(7), ml.җ())
+                TextＹ方向長.Text = Format(SutiNyurokuData(8), ml.җ())
+                TextＸ方向増減.Text = Format(SutiNyurokuData(21), ml.җ())
+                TextＹ方向増減.Text = Format(SutiNyurokuData(22), ml.җ())
                 Text回転角度.Text = HooiKaiten
                 ' TatamiMai 0 to 13 each select one tatami-count button; other values select none.
                 If TatamiMai = 0 Then Radio帖数直.Checked = True
@@ -916,7 +916,7 @@ Partial Public Class zokuseihensyu
             Else
                 Me.Top = KoFormSettei(5, 1)
             End If
-            Me.Text = kke()
+            Me.Text = ml.kke()
             Group通芯名.Visible = True
             Group通芯名.Top = 6
             Group通芯名.Left = 6
@@ -985,8 +985,8 @@ Partial Public Class zokuseihensyu
                 jza(1) = 0
                 jza(2) = WWyy1
                 jza(3) = 0
-                TextＸ座標基準.Text = Format(WWxx1, җ())
-                TextＹ座標基準.Text = Format(WWyy1, җ())
+                TextＸ座標基準.Text = Format(WWxx1, ml.җ())
+                TextＹ座標基準.Text = Format(WWyy1, ml.җ())
                 Group基準座標.Visible = True
             ElseIf CadData(WWorkLine, 0) = 400 Then  '20130904
                 jza(0) = WWxx1
@@ -1017,14 +1017,14 @@ Partial Public Class zokuseihensyu
                 ' Columns 9 and 10 each describe one side: 1 shows the kjb() text, and any other
                 ' value shows the kjc() text.
                 If CadData(WWorkLine, 9) = 1 Then
-                    Label出隅１.Text = kjb()
+                    Label出隅１.Text = ml.kjb()
                 Else
-                    Label出隅１.Text = kjc()
+                    Label出隅１.Text = ml.kjc()
                 End If
                 If CadData(WWorkLine, 10) = 1 Then
-                    Label出隅２.Text = kjb()
+                    Label出隅２.Text = ml.kjb()
                 Else
-                    Label出隅２.Text = kjc()
+                    Label出隅２.Text = ml.kjc()
                 End If
                 ' Joint codes 1 and 31 both mean T1, 2 and 32 mean T2, and 33 means T3. Everything
                 ' else, including 3, falls to Radioなし.
@@ -1093,9 +1093,9 @@ Partial Public Class zokuseihensyu
                 TextＸ方向長.Enabled = False
                 TextＹ方向長.Enabled = True
                 TextＸ方向増減.Enabled = False
-                TextＸ方向増減.Text = җ()
+                TextＸ方向増減.Text = ml.җ()
                 TextＹ方向増減.Enabled = True
-                TextＹ方向増減.Text = җ()
+                TextＹ方向増減.Text = ml.җ()
                 Button1.Enabled = False
                 Button4.Enabled = False
                 Button2.Enabled = True
@@ -1108,9 +1108,9 @@ Partial Public Class zokuseihensyu
                 TextＸ方向長.Enabled = True
                 TextＹ方向長.Enabled = False
                 TextＸ方向増減.Enabled = True
-                TextＸ方向増減.Text = җ()
+                TextＸ方向増減.Text = ml.җ()
                 TextＹ方向増減.Enabled = False
-                TextＹ方向増減.Text = җ()
+                TextＹ方向増減.Text = ml.җ()
                 Button1.Enabled = True
                 Button4.Enabled = True
                 Button2.Enabled = False
@@ -1173,7 +1173,7 @@ Partial Public Class zokuseihensyu
                     jza(2) = WWyy1
                     jza(3) = WWyy2
                 End If
-                Call tpt()
+                Call 基準位置表示()
 
                 Combo部屋名.Text = Situmei
                 Me.Width = 363
@@ -1229,9 +1229,9 @@ Partial Public Class zokuseihensyu
                 Group帖数.Left = 354
                 Group帖数.Top = 6
                 Text回転角度.Text = HooiKaiten
-                Me.Text = kkf()
-                Button設定.Text = kkb()
-                Group基準座標.Text = kkc()
+                Me.Text = ml.kkf()
+                Button設定.Text = ml.kkb()
+                Group基準座標.Text = ml.kkc()
                 Combo部屋名.Text = ""
                 WWxx1 = 0
                 WWxx2 = 0
@@ -1239,10 +1239,10 @@ Partial Public Class zokuseihensyu
                 WWyy2 = 0
                 TextＸ座標オフセット.Visible = False
                 TextＹ座標オフセット.Visible = False
-                TextＸ方向長.Text = Format(SutiNyurokuData(10), җ())
-                TextＹ方向長.Text = Format(SutiNyurokuData(11), җ())
-                TextＸ方向増減.Text = Format(SutiNyurokuData(21), җ())
-                TextＹ方向増減.Text = Format(SutiNyurokuData(22), җ())
+                TextＸ方向長.Text = Format(SutiNyurokuData(10), ml.җ())
+                TextＹ方向長.Text = Format(SutiNyurokuData(11), ml.җ())
+                TextＸ方向増減.Text = Format(SutiNyurokuData(21), ml.җ())
+                TextＹ方向増減.Text = Format(SutiNyurokuData(22), ml.җ())
                 If TatamiMai = 0 Then Radio帖数直.Checked = True
                 If TatamiMai = 1 Then Radio帖数05.Checked = True
                 If TatamiMai = 2 Then Radio帖数1v.Checked = True
@@ -1279,11 +1279,11 @@ Partial Public Class zokuseihensyu
             ' KoyaTakasa 0 shows the kkg() text; otherwise the value is multiplied by 1000, so 1.4
             ' shows as 1400. The maximum label uses the same scale, taken for the current Kaisu.
             If KoyaTakasa = 0 Then
-                Text物置高.Text = kkg()
+                Text物置高.Text = ml.kkg()
             Else
-                Text物置高.Text = Format(KoyaTakasa * 1000, җ())
+                Text物置高.Text = Format(KoyaTakasa * 1000, ml.җ())
             End If
-            Label物置最大高.Text = Format(MaxKoyaTakasa(Kaisu) * 1000, җ())
+            Label物置最大高.Text = Format(MaxKoyaTakasa(Kaisu) * 1000, ml.җ())
             ' Option 2 is re-enabled here, but when the group was disabled above, TaiyoPanel is
             ' already 0, so option 1 stays selected.
             Radio小屋太陽２.Enabled = True
@@ -1357,13 +1357,13 @@ Partial Public Class zokuseihensyu
             ' Column 11 may hold two distances split by the khh() separator. The part before it
             ' goes to Text最短距離２ and the part after to Text最短距離１. A single value goes to Text最短距離２
             ' only, and zero shows as blank.
-            If InStr(CadData(WWorkLine, 11), khh()) > 0 Then
-                Text最短距離２.Text = Format(Left(CadData(WWorkLine, 11), InStr(CadData(WWorkLine, 11), khh()) - 1), җ())
-                Text最短距離１.Text = Format(Mid(CadData(WWorkLine, 11), InStr(CadData(WWorkLine, 11), khh()) + 1), җ())
+            If InStr(CadData(WWorkLine, 11), ml.khh()) > 0 Then
+                Text最短距離２.Text = Format(Strings.Left(CadData(WWorkLine, 11), InStr(CadData(WWorkLine, 11), ml.khh()) - 1), ml.җ())
+                Text最短距離１.Text = Format(Mid(CadData(WWorkLine, 11), InStr(CadData(WWorkLine, 11), ml.khh()) + 1), ml.җ())
                 If Val(Text最短距離２.Text) = 0 Then Text最短距離２.Text = ""
                 If Val(Text最短距離１.Text) = 0 Then Text最短距離１.Text = ""
             ElseIf Val(CadData(WWorkLine, 11)) > 0 Then
-                Text最短距離２.Text = Format(CadData(WWorkLine, 11), җ())
+                Text最短距離２.Text = Format(CadData(WWorkLine, 11), ml.җ())
                 Text最短距離１.Text = ""
             Else
                 Text最短距離２.Text = ""
@@ -1376,90 +1376,90 @@ Partial Public Class zokuseihensyu
             ' then type, ratio, distance and amount for the first zone, the same four for the
             ' second, and type, ratio and distance for the combined zone. Each step cuts off the
             ' field just read, and the last field has no trailing separator.
-            If WZAI1 = kfb() Or WZAI1 = "" Then
+            If WZAI1 = ml.kfb() Or WZAI1 = "" Then
                 Textゾーン１補正距離.Text = ""
-            ElseIf InStr(WZAI1, khh()) > 0 Then
+            ElseIf InStr(WZAI1, ml.khh()) > 0 Then
                 ' If a field is missing, InStr returns 0, Left is asked for -1 characters and
                 ' raises an error. Under On Error Resume Next that assignment is skipped.
-                Textゾーン１補正距離.Text = Format(Val(Left(WZAI2, InStr(WZAI2, khh()) - 1)), җ())
-                WZAI2 = Mid(WZAI2, InStr(WZAI2, khh()) + 1)
-                Text合成ゾーン１種類.Text = Trim(Left(WZAI2, InStr(WZAI2, khh()) - 1))
-                WZAI2 = Mid(WZAI2, InStr(WZAI2, khh()) + 1)
-                Text合成ゾーン１床倍.Text = Format(Val(Left(WZAI2, InStr(WZAI2, khh()) - 1)), kfa())
+                Textゾーン１補正距離.Text = Format(Val(Strings.Left(WZAI2, InStr(WZAI2, ml.khh()) - 1)), ml.җ())
+                WZAI2 = Mid(WZAI2, InStr(WZAI2, ml.khh()) + 1)
+                Text合成ゾーン１種類.Text = Trim(Strings.Left(WZAI2, InStr(WZAI2, ml.khh()) - 1))
+                WZAI2 = Mid(WZAI2, InStr(WZAI2, ml.khh()) + 1)
+                Text合成ゾーン１床倍.Text = Format(Val(Strings.Left(WZAI2, InStr(WZAI2, ml.khh()) - 1)), ml.kfa())
                 ' Zero ratios, distances and amounts are shown blank rather than as 0.
                 If Val(Text合成ゾーン１床倍.Text) = 0 Then Text合成ゾーン１床倍.Text = ""
-                WZAI2 = Mid(WZAI2, InStr(WZAI2, khh()) + 1)
-                Text合成ゾーン１距離.Text = Format(Val(Left(WZAI2, InStr(WZAI2, khh()) - 1)), җ())
+                WZAI2 = Mid(WZAI2, InStr(WZAI2, ml.khh()) + 1)
+                Text合成ゾーン１距離.Text = Format(Val(Strings.Left(WZAI2, InStr(WZAI2, ml.khh()) - 1)), ml.җ())
                 If Val(Text合成ゾーン１距離.Text) = 0 Then Text合成ゾーン１距離.Text = ""
-                WZAI2 = Mid(WZAI2, InStr(WZAI2, khh()) + 1)
-                Text合成ゾーン１床量.Text = Format(Val(Left(WZAI2, InStr(WZAI2, khh()) - 1)), kfa())
+                WZAI2 = Mid(WZAI2, InStr(WZAI2, ml.khh()) + 1)
+                Text合成ゾーン１床量.Text = Format(Val(Strings.Left(WZAI2, InStr(WZAI2, ml.khh()) - 1)), ml.kfa())
                 If Val(Text合成ゾーン１床量.Text) = 0 Then Text合成ゾーン１床量.Text = ""
-                WZAI2 = Mid(WZAI2, InStr(WZAI2, khh()) + 1)
-                Text合成ゾーン３種類.Text = Trim(Left(WZAI2, InStr(WZAI2, khh()) - 1))
-                WZAI2 = Mid(WZAI2, InStr(WZAI2, khh()) + 1)
-                Text合成ゾーン３床倍.Text = Format(Val(Left(WZAI2, InStr(WZAI2, khh()) - 1)), kfa())
+                WZAI2 = Mid(WZAI2, InStr(WZAI2, ml.khh()) + 1)
+                Text合成ゾーン３種類.Text = Trim(Strings.Left(WZAI2, InStr(WZAI2, ml.khh()) - 1))
+                WZAI2 = Mid(WZAI2, InStr(WZAI2, ml.khh()) + 1)
+                Text合成ゾーン３床倍.Text = Format(Val(Strings.Left(WZAI2, InStr(WZAI2, ml.khh()) - 1)), ml.kfa())
                 If Val(Text合成ゾーン３床倍.Text) = 0 Then Text合成ゾーン３床倍.Text = ""
-                WZAI2 = Mid(WZAI2, InStr(WZAI2, khh()) + 1)
-                Text合成ゾーン３距離.Text = Format(Val(Left(WZAI2, InStr(WZAI2, khh()) - 1)), җ())
+                WZAI2 = Mid(WZAI2, InStr(WZAI2, ml.khh()) + 1)
+                Text合成ゾーン３距離.Text = Format(Val(Strings.Left(WZAI2, InStr(WZAI2, ml.khh()) - 1)), ml.җ())
                 If Val(Text合成ゾーン３距離.Text) = 0 Then Text合成ゾーン３距離.Text = ""
-                WZAI2 = Mid(WZAI2, InStr(WZAI2, khh()) + 1)
-                Text合成ゾーン３床量.Text = Format(Val(Left(WZAI2, InStr(WZAI2, khh()) - 1)), kfa())
+                WZAI2 = Mid(WZAI2, InStr(WZAI2, ml.khh()) + 1)
+                Text合成ゾーン３床量.Text = Format(Val(Strings.Left(WZAI2, InStr(WZAI2, ml.khh()) - 1)), ml.kfa())
                 If Val(Text合成ゾーン３床量.Text) = 0 Then Text合成ゾーン３床量.Text = ""
-                WZAI2 = Mid(WZAI2, InStr(WZAI2, khh()) + 1)
-                Text合成ゾーン１３種類.Text = Trim(Left(WZAI2, InStr(WZAI2, khh()) - 1))
-                WZAI2 = Mid(WZAI2, InStr(WZAI2, khh()) + 1)
-                Text合成ゾーン１３床倍.Text = Format(Val(Left(WZAI2, InStr(WZAI2, khh()) - 1)), kfa())
+                WZAI2 = Mid(WZAI2, InStr(WZAI2, ml.khh()) + 1)
+                Text合成ゾーン１３種類.Text = Trim(Strings.Left(WZAI2, InStr(WZAI2, ml.khh()) - 1))
+                WZAI2 = Mid(WZAI2, InStr(WZAI2, ml.khh()) + 1)
+                Text合成ゾーン１３床倍.Text = Format(Val(Strings.Left(WZAI2, InStr(WZAI2, ml.khh()) - 1)), ml.kfa())
                 If Val(Text合成ゾーン１３床倍.Text) = 0 Then Text合成ゾーン１３床倍.Text = ""
-                WZAI2 = Mid(WZAI2, InStr(WZAI2, khh()) + 1)
-                Text合成ゾーン１３距離.Text = Format(Val(WZAI2), җ())
+                WZAI2 = Mid(WZAI2, InStr(WZAI2, ml.khh()) + 1)
+                Text合成ゾーン１３距離.Text = Format(Val(WZAI2), ml.җ())
                 If Val(Text合成ゾーン１３距離.Text) = 0 Then Text合成ゾーン１３距離.Text = ""
             Else
-                Textゾーン１補正距離.Text = Format(Val(WZAI1), җ())
+                Textゾーン１補正距離.Text = Format(Val(WZAI1), ml.җ())
             End If
             WZAI1 = CadData(WWorkLine, 13)
             WZAI2 = CadData(WWorkLine, 13)
-            If WZAI1 = kfb() Or WZAI1 = "" Then
+            If WZAI1 = ml.kfb() Or WZAI1 = "" Then
                 Textゾーン２補正距離.Text = ""
-            ElseIf InStr(WZAI1, khh()) > 0 Then
-                Textゾーン２補正距離.Text = Format(Val(Left(WZAI2, InStr(WZAI2, khh()) - 1)), җ())
-                WZAI2 = Mid(WZAI2, InStr(WZAI2, khh()) + 1)
-                Text合成ゾーン２種類.Text = Trim(Left(WZAI2, InStr(WZAI2, khh()) - 1))
-                WZAI2 = Mid(WZAI2, InStr(WZAI2, khh()) + 1)
-                Text合成ゾーン２床倍.Text = Format(Val(Left(WZAI2, InStr(WZAI2, khh()) - 1)), kfa())
+            ElseIf InStr(WZAI1, ml.khh()) > 0 Then
+                Textゾーン２補正距離.Text = Format(Val(Strings.Left(WZAI2, InStr(WZAI2, ml.khh()) - 1)), ml.җ())
+                WZAI2 = Mid(WZAI2, InStr(WZAI2, ml.khh()) + 1)
+                Text合成ゾーン２種類.Text = Trim(Strings.Left(WZAI2, InStr(WZAI2, ml.khh()) - 1))
+                WZAI2 = Mid(WZAI2, InStr(WZAI2, ml.khh()) + 1)
+                Text合成ゾーン２床倍.Text = Format(Val(Strings.Left(WZAI2, InStr(WZAI2, ml.khh()) - 1)), ml.kfa())
                 If Val(Text合成ゾーン２床倍.Text) = 0 Then Text合成ゾーン２床倍.Text = ""
-                WZAI2 = Mid(WZAI2, InStr(WZAI2, khh()) + 1)
-                Text合成ゾーン２距離.Text = Format(Val(Left(WZAI2, InStr(WZAI2, khh()) - 1)), җ())
+                WZAI2 = Mid(WZAI2, InStr(WZAI2, ml.khh()) + 1)
+                Text合成ゾーン２距離.Text = Format(Val(Strings.Left(WZAI2, InStr(WZAI2, ml.khh()) - 1)), ml.җ())
                 If Val(Text合成ゾーン２距離.Text) = 0 Then Text合成ゾーン２距離.Text = ""
-                WZAI2 = Mid(WZAI2, InStr(WZAI2, khh()) + 1)
-                Text合成ゾーン２床量.Text = Format(Val(Left(WZAI2, InStr(WZAI2, khh()) - 1)), kfa())
+                WZAI2 = Mid(WZAI2, InStr(WZAI2, ml.khh()) + 1)
+                Text合成ゾーン２床量.Text = Format(Val(Strings.Left(WZAI2, InStr(WZAI2, ml.khh()) - 1)), ml.kfa())
                 If Val(Text合成ゾーン２床量.Text) = 0 Then Text合成ゾーン２床量.Text = ""
-                WZAI2 = Mid(WZAI2, InStr(WZAI2, khh()) + 1)
-                Text合成ゾーン４種類.Text = Trim(Left(WZAI2, InStr(WZAI2, khh()) - 1))
-                WZAI2 = Mid(WZAI2, InStr(WZAI2, khh()) + 1)
-                Text合成ゾーン４床倍.Text = Format(Val(Left(WZAI2, InStr(WZAI2, khh()) - 1)), kfa())
+                WZAI2 = Mid(WZAI2, InStr(WZAI2, ml.khh()) + 1)
+                Text合成ゾーン４種類.Text = Trim(Strings.Left(WZAI2, InStr(WZAI2, ml.khh()) - 1))
+                WZAI2 = Mid(WZAI2, InStr(WZAI2, ml.khh()) + 1)
+                Text合成ゾーン４床倍.Text = Format(Val(Strings.Left(WZAI2, InStr(WZAI2, ml.khh()) - 1)), ml.kfa())
                 If Val(Text合成ゾーン４床倍.Text) = 0 Then Text合成ゾーン４床倍.Text = ""
-                WZAI2 = Mid(WZAI2, InStr(WZAI2, khh()) + 1)
-                Text合成ゾーン４距離.Text = Format(Val(Left(WZAI2, InStr(WZAI2, khh()) - 1)), җ())
+                WZAI2 = Mid(WZAI2, InStr(WZAI2, ml.khh()) + 1)
+                Text合成ゾーン４距離.Text = Format(Val(Strings.Left(WZAI2, InStr(WZAI2, ml.khh()) - 1)), ml.җ())
                 If Val(Text合成ゾーン４距離.Text) = 0 Then Text合成ゾーン４距離.Text = ""
-                WZAI2 = Mid(WZAI2, InStr(WZAI2, khh()) + 1)
-                Text合成ゾーン４床量.Text = Format(Val(Left(WZAI2, InStr(WZAI2, khh()) - 1)), kfa())
+                WZAI2 = Mid(WZAI2, InStr(WZAI2, ml.khh()) + 1)
+                Text合成ゾーン４床量.Text = Format(Val(Strings.Left(WZAI2, InStr(WZAI2, ml.khh()) - 1)), ml.kfa())
                 If Val(Text合成ゾーン４床量.Text) = 0 Then Text合成ゾーン４床量.Text = ""
-                WZAI2 = Mid(WZAI2, InStr(WZAI2, khh()) + 1)
-                Text合成ゾーン２４種類.Text = Trim(Left(WZAI2, InStr(WZAI2, khh()) - 1))
-                WZAI2 = Mid(WZAI2, InStr(WZAI2, khh()) + 1)
-                Text合成ゾーン２４床倍.Text = Format(Val(Left(WZAI2, InStr(WZAI2, khh()) - 1)), kfa())
+                WZAI2 = Mid(WZAI2, InStr(WZAI2, ml.khh()) + 1)
+                Text合成ゾーン２４種類.Text = Trim(Strings.Left(WZAI2, InStr(WZAI2, ml.khh()) - 1))
+                WZAI2 = Mid(WZAI2, InStr(WZAI2, ml.khh()) + 1)
+                Text合成ゾーン２４床倍.Text = Format(Val(Strings.Left(WZAI2, InStr(WZAI2, ml.khh()) - 1)), ml.kfa())
                 If Val(Text合成ゾーン２４床倍.Text) = 0 Then Text合成ゾーン２４床倍.Text = ""
-                WZAI2 = Mid(WZAI2, InStr(WZAI2, khh()) + 1)
-                Text合成ゾーン２４距離.Text = Format(Val(WZAI2), җ())
+                WZAI2 = Mid(WZAI2, InStr(WZAI2, ml.khh()) + 1)
+                Text合成ゾーン２４距離.Text = Format(Val(WZAI2), ml.җ())
                 If Val(Text合成ゾーン２４距離.Text) = 0 Then Text合成ゾーン２４距離.Text = ""
             Else
-                Textゾーン２補正距離.Text = Format(Val(WZAI1), җ())
+                Textゾーン２補正距離.Text = Format(Val(WZAI1), ml.җ())
             End If
 
             ' Column 14 is ratio then type, split at the first separator.
-            If InStr(CadData(WWorkLine, 14), khh()) > 0 Then
-                Textゾーン１補正床倍.Text = Left(CadData(WWorkLine, 14), InStr(CadData(WWorkLine, 14), khh()) - 1)
-                Textゾーン１補正種類.Text = Mid(CadData(WWorkLine, 14), InStr(CadData(WWorkLine, 14), khh()) + 1)
+            If InStr(CadData(WWorkLine, 14), ml.khh()) > 0 Then
+                Textゾーン１補正床倍.Text = Strings.Left(CadData(WWorkLine, 14), InStr(CadData(WWorkLine, 14), ml.khh()) - 1)
+                Textゾーン１補正種類.Text = Mid(CadData(WWorkLine, 14), InStr(CadData(WWorkLine, 14), ml.khh()) + 1)
             Else
                 Textゾーン１補正床倍.Text = ""
                 Textゾーン１補正種類.Text = ""
@@ -1467,13 +1467,13 @@ Partial Public Class zokuseihensyu
             ' Column 15 is ratio, type and an optional flag. Zone 2 is enabled when the flag
             ' equals Γ(), when no flag is stored, or when the column has no separator at all. Any
             ' other flag disables zone 2 and clears its inputs.
-            If InStr(CadData(WWorkLine, 15), khh()) > 0 Then
-                Textゾーン２補正床倍.Text = Left(CadData(WWorkLine, 15), InStr(CadData(WWorkLine, 15), khh()) - 1)
-                WZAI1 = Mid(CadData(WWorkLine, 15), InStr(CadData(WWorkLine, 15), khh()) + 1)
-                If InStr(WZAI1, khh()) > 0 Then
-                    Textゾーン２補正種類.Text = Left(WZAI1, InStr(WZAI1, khh()) - 1)
-                    WZAI1 = Mid(WZAI1, InStr(WZAI1, khh()) + 1)
-                    If WZAI1 = Γ() Then
+            If InStr(CadData(WWorkLine, 15), ml.khh()) > 0 Then
+                Textゾーン２補正床倍.Text = Strings.Left(CadData(WWorkLine, 15), InStr(CadData(WWorkLine, 15), ml.khh()) - 1)
+                WZAI1 = Mid(CadData(WWorkLine, 15), InStr(CadData(WWorkLine, 15), ml.khh()) + 1)
+                If InStr(WZAI1, ml.khh()) > 0 Then
+                    Textゾーン２補正種類.Text = Strings.Left(WZAI1, InStr(WZAI1, ml.khh()) - 1)
+                    WZAI1 = Mid(WZAI1, InStr(WZAI1, ml.khh()) + 1)
+                    If WZAI1 = ml.Γ() Then
                         Checkゾーン２.Checked = True
                         Textゾーン２補正距離.Enabled = True
                         Textゾーン２補正床倍.Enabled = True
@@ -1517,23 +1517,23 @@ Partial Public Class zokuseihensyu
                 Label71.Enabled = True
                 Label72.Enabled = True
             End If
-            Text区画面積.Text = Format(Val(CadData(WWorkLine, 10)), kfa())
+            Text区画面積.Text = Format(Val(CadData(WWorkLine, 10)), ml.kfa())
 
             Call kao()
 
             ' Column 6 gives the section direction. Values 1 and 2 swap the roles of jzg and jzh
             ' and use different label texts.
             If CadData(WWorkLine, 6) = 1 Then
-                Label60.Text = kkh()
-                Label61.Text = kki()
-                Label62.Text = kkj()
-                Label63.Text = kkk()
-                Label68.Text = kkl()
-                Label67.Text = kkm()
-                Label69.Text = kkn()
-                Label71.Text = kko()
-                Label70.Text = kkp()
-                Label72.Text = kkq()
+                Label60.Text = ml.kkh()
+                Label61.Text = ml.kki()
+                Label62.Text = ml.kkj()
+                Label63.Text = ml.kkk()
+                Label68.Text = ml.kkl()
+                Label67.Text = ml.kkm()
+                Label69.Text = ml.kkn()
+                Label71.Text = ml.kko()
+                Label70.Text = ml.kkp()
+                Label72.Text = ml.kkq()
                 Label区画線間距離.Text = Math.Abs(jzh(0) - jzh(1))
                 ' Each side's span is a single segment when its extra pair of values is equal, and
                 ' otherwise the sum of two segments. The larger of jzi(0) and jzi(1) is shown. For
@@ -1554,20 +1554,20 @@ Partial Public Class zokuseihensyu
                 Else
                     Label最短距離.Text = jzi(0)
                 End If
-                Radio壁線方向基点1.Text = kjd()
-                Radio壁線方向基点2.Text = kje()
+                Radio壁線方向基点1.Text = ml.kjd()
+                Radio壁線方向基点2.Text = ml.kje()
                 Text壁線方向距離変更.Text = Label最短距離.Text
             ElseIf CadData(WWorkLine, 6) = 2 Then
-                Label60.Text = kkr()
-                Label61.Text = kks()
-                Label62.Text = kkt()
-                Label63.Text = kku()
-                Label68.Text = kkv()
-                Label67.Text = kkw()
-                Label69.Text = kkx()
-                Label71.Text = kky()
-                Label70.Text = kkz()
-                Label72.Text = kla()
+                Label60.Text = ml.kkr()
+                Label61.Text = ml.kks()
+                Label62.Text = ml.kkt()
+                Label63.Text = ml.kku()
+                Label68.Text = ml.kkv()
+                Label67.Text = ml.kkw()
+                Label69.Text = ml.kkx()
+                Label71.Text = ml.kky()
+                Label70.Text = ml.kkz()
+                Label72.Text = ml.kla()
                 Label区画線間距離.Text = Math.Abs(jzg(0) - jzg(1))
                 ' The same rule applies for direction 2, using jzh and jzj.
                 If jzh(4) = jzh(5) Then
@@ -1585,14 +1585,14 @@ Partial Public Class zokuseihensyu
                 Else
                     Label最短距離.Text = jzj(0)
                 End If
-                Radio壁線方向基点1.Text = kjf()
-                Radio壁線方向基点2.Text = kjg()
+                Radio壁線方向基点1.Text = ml.kjf()
+                Radio壁線方向基点2.Text = ml.kjg()
                 Text壁線方向距離変更.Text = Label最短距離.Text
             End If
             ' Column 12 is read again to choose between kau and kaq by the same empty-or-kfb()
             ' test used above.
             WZAI1 = CadData(WWorkLine, 12)
-            If WZAI1 = kfb() Or WZAI1 = "" Then
+            If WZAI1 = ml.kfb() Or WZAI1 = "" Then
                 Call kau()
             Else
                 Call kaq()
@@ -1656,7 +1656,7 @@ Partial Public Class zokuseihensyu
                 If CadData(WWorkLine, 9) - 1 = 4 Then Radio性能壁小窓.Checked = True
                 ' In this compact layout the multiplier uses the khl() format; the full layout
                 ' uses kfa().
-                Label性能壁倍率.Text = Format(CadData(WWorkLine, 5), khl())
+                Label性能壁倍率.Text = Format(CadData(WWorkLine, 5), ml.khl())
             Else
                 Me.Width = 502
                 Me.Height = 310
@@ -1764,7 +1764,7 @@ Partial Public Class zokuseihensyu
                     If CadData(WWorkLine, 10) - 1 = 4 Then RadioButton準壁5.Checked = True
                     If CadData(WWorkLine, 10) - 1 = 5 Then RadioButton準壁6.Checked = True
                     If CadData(WWorkLine, 10) - 1 = 53 Then RadioButton準壁7.Checked = True
-                    Label性能壁倍率.Text = Format(CadData(WWorkLine, 5), kfa())
+                    Label性能壁倍率.Text = Format(CadData(WWorkLine, 5), ml.kfa())
                 Else
                     Me.Height = 355
                     Button設定.Top = 231
@@ -1774,10 +1774,10 @@ Partial Public Class zokuseihensyu
                     Group回転.Visible = True
                     Group回転.Left = 6
                     Group回転.Top = 184
-                    Me.Text = tpy()
+                    Me.Text = ml.tpy()
                     Panel1.Visible = True
-                    Button設定.Text = kkb()
-                    Group基準座標.Text = kkc()
+                    Button設定.Text = ml.kkb()
+                    Group基準座標.Text = ml.kkc()
                     WWxx1 = 0
                     WWxx2 = 0
                     WWyy1 = 0
@@ -1790,32 +1790,32 @@ Partial Public Class zokuseihensyu
                     If SutiNyurokuData(0) = 0 Then RadioButtonＸ方向.Checked = True
                     If SutiNyurokuData(0) = 1 Then RadioButtonＹ方向.Checked = True
                     If SutiNyurokuData(3) = 0 Then
-                        TextＸ方向長.Text = Format(GRID * 2, җ())
+                        TextＸ方向長.Text = Format(GRID * 2, ml.җ())
                     Else
-                        TextＸ方向長.Text = Format(SutiNyurokuData(3), җ())
+                        TextＸ方向長.Text = Format(SutiNyurokuData(3), ml.җ())
                     End If
                     If SutiNyurokuData(4) = 0 Then
-                        TextＹ方向長.Text = Format(GRID * 2, җ())
+                        TextＹ方向長.Text = Format(GRID * 2, ml.җ())
                     Else
-                        TextＹ方向長.Text = Format(SutiNyurokuData(4), җ())
+                        TextＹ方向長.Text = Format(SutiNyurokuData(4), ml.җ())
                     End If
-                    TextＸ方向増減.Text = Format(SutiNyurokuData(21), җ())
-                    TextＹ方向増減.Text = Format(SutiNyurokuData(22), җ())
+                    TextＸ方向増減.Text = Format(SutiNyurokuData(21), ml.җ())
+                    TextＹ方向増減.Text = Format(SutiNyurokuData(22), ml.җ())
                     Radio基準ＣＭ.Enabled = False
                     Radio基準ＣＭ.BackColor = Color.Gray
                     Text回転角度.Text = HooiKaiten
                     If RadioButtonＸ方向.Checked = True Then
-                        If jzp = 3 Or jzp = 4 Then
-                            If jzp = 3 Then Radio基準ＬＭ.Checked = True
-                            If jzp = 4 Then Radio基準ＲＭ.Checked = True
+                        If 設定軸名記憶 = 3 Or 設定軸名記憶 = 4 Then
+                            If 設定軸名記憶 = 3 Then Radio基準ＬＭ.Checked = True
+                            If 設定軸名記憶 = 4 Then Radio基準ＲＭ.Checked = True
                         End If
                     ElseIf RadioButtonＹ方向.Checked = True Then
-                        If jzp = 1 Or jzp = 2 Then
-                            If jzp = 1 Then Radio基準ＣＵ.Checked = True
-                            If jzp = 2 Then Radio基準ＣＤ.Checked = True
+                        If 設定軸名記憶 = 1 Or 設定軸名記憶 = 2 Then
+                            If 設定軸名記憶 = 1 Then Radio基準ＣＵ.Checked = True
+                            If 設定軸名記憶 = 2 Then Radio基準ＣＤ.Checked = True
                         End If
                     End If
-                    Z()
+                    MenZaiSeinoHyoji()
                 End If
             End If
             Exit Sub
@@ -1849,74 +1849,74 @@ Partial Public Class zokuseihensyu
             Group水平構面.Visible = True
             Group水平構面.Left = 6
             Group水平構面.Top = 6
-            Text火打Ｘオフセット.Text = җ()
-            Text火打Ｙオフセット.Text = җ()
+            Text火打Ｘオフセット.Text = ml.җ()
+            Text火打Ｙオフセット.Text = ml.җ()
             ' With YukaBairituChk on, materials 15 to 20 get the alternative tooltips, and
             ' Radio面材０ gets none from this handler.
             If YukaBairituChk = False Then
-                ToolTip1.SetToolTip(Radio面材０, klb())
-                ToolTip1.SetToolTip(Radio面材１, klc())
-                ToolTip1.SetToolTip(Radio面材２, kld())
-                ToolTip1.SetToolTip(Radio面材３, kle())
-                ToolTip1.SetToolTip(Radio面材４, klf())
-                ToolTip1.SetToolTip(Radio面材５, klg())
-                ToolTip1.SetToolTip(Radio面材６, klh())
-                ToolTip1.SetToolTip(Radio面材７, kli())
-                ToolTip1.SetToolTip(Radio面材８, klj())
-                ToolTip1.SetToolTip(Radio面材９, klk())
-                ToolTip1.SetToolTip(Radio面材１０, kll())
-                ToolTip1.SetToolTip(Radio面材１１, klm())
-                ToolTip1.SetToolTip(Radio面材１２, kln())
-                ToolTip1.SetToolTip(Radio面材１３, klo())
-                ToolTip1.SetToolTip(Radio面材１４, klp())
-                ToolTip1.SetToolTip(Radio面材１５, klq())
-                ToolTip1.SetToolTip(Radio面材１６, klr())
-                ToolTip1.SetToolTip(Radio面材１７, kls())
-                ToolTip1.SetToolTip(Radio面材１８, klt())
-                ToolTip1.SetToolTip(Radio面材１９, klu())
-                ToolTip1.SetToolTip(Radio面材２０, klv())
+                ToolTip1.SetToolTip(Radio面材０, ml.klb())
+                ToolTip1.SetToolTip(Radio面材１, ml.klc())
+                ToolTip1.SetToolTip(Radio面材２, ml.kld())
+                ToolTip1.SetToolTip(Radio面材３, ml.kle())
+                ToolTip1.SetToolTip(Radio面材４, ml.klf())
+                ToolTip1.SetToolTip(Radio面材５, ml.klg())
+                ToolTip1.SetToolTip(Radio面材６, ml.klh())
+                ToolTip1.SetToolTip(Radio面材７, ml.kli())
+                ToolTip1.SetToolTip(Radio面材８, ml.klj())
+                ToolTip1.SetToolTip(Radio面材９, ml.klk())
+                ToolTip1.SetToolTip(Radio面材１０, ml.kll())
+                ToolTip1.SetToolTip(Radio面材１１, ml.klm())
+                ToolTip1.SetToolTip(Radio面材１２, ml.kln())
+                ToolTip1.SetToolTip(Radio面材１３, ml.klo())
+                ToolTip1.SetToolTip(Radio面材１４, ml.klp())
+                ToolTip1.SetToolTip(Radio面材１５, ml.klq())
+                ToolTip1.SetToolTip(Radio面材１６, ml.klr())
+                ToolTip1.SetToolTip(Radio面材１７, ml.kls())
+                ToolTip1.SetToolTip(Radio面材１８, ml.klt())
+                ToolTip1.SetToolTip(Radio面材１９, ml.klu())
+                ToolTip1.SetToolTip(Radio面材２０, ml.klv())
             Else
-                ToolTip1.SetToolTip(Radio面材１, klc())
-                ToolTip1.SetToolTip(Radio面材２, kld())
-                ToolTip1.SetToolTip(Radio面材３, kle())
-                ToolTip1.SetToolTip(Radio面材４, klf())
-                ToolTip1.SetToolTip(Radio面材５, klg())
-                ToolTip1.SetToolTip(Radio面材６, klh())
-                ToolTip1.SetToolTip(Radio面材７, kli())
-                ToolTip1.SetToolTip(Radio面材８, klj())
-                ToolTip1.SetToolTip(Radio面材９, klk())
-                ToolTip1.SetToolTip(Radio面材１０, kll())
-                ToolTip1.SetToolTip(Radio面材１１, klm())
-                ToolTip1.SetToolTip(Radio面材１２, kln())
-                ToolTip1.SetToolTip(Radio面材１３, klo())
-                ToolTip1.SetToolTip(Radio面材１４, klp())
-                ToolTip1.SetToolTip(Radio面材１５, klw())
-                ToolTip1.SetToolTip(Radio面材１６, klx())
-                ToolTip1.SetToolTip(Radio面材１７, kly())
-                ToolTip1.SetToolTip(Radio面材１８, klz())
-                ToolTip1.SetToolTip(Radio面材１９, kma())
-                ToolTip1.SetToolTip(Radio面材２０, kmb())
+                ToolTip1.SetToolTip(Radio面材１, ml.klc())
+                ToolTip1.SetToolTip(Radio面材２, ml.kld())
+                ToolTip1.SetToolTip(Radio面材３, ml.kle())
+                ToolTip1.SetToolTip(Radio面材４, ml.klf())
+                ToolTip1.SetToolTip(Radio面材５, ml.klg())
+                ToolTip1.SetToolTip(Radio面材６, ml.klh())
+                ToolTip1.SetToolTip(Radio面材７, ml.kli())
+                ToolTip1.SetToolTip(Radio面材８, ml.klj())
+                ToolTip1.SetToolTip(Radio面材９, ml.klk())
+                ToolTip1.SetToolTip(Radio面材１０, ml.kll())
+                ToolTip1.SetToolTip(Radio面材１１, ml.klm())
+                ToolTip1.SetToolTip(Radio面材１２, ml.kln())
+                ToolTip1.SetToolTip(Radio面材１３, ml.klo())
+                ToolTip1.SetToolTip(Radio面材１４, ml.klp())
+                ToolTip1.SetToolTip(Radio面材１５, ml.klw())
+                ToolTip1.SetToolTip(Radio面材１６, ml.klx())
+                ToolTip1.SetToolTip(Radio面材１７, ml.kly())
+                ToolTip1.SetToolTip(Radio面材１８, ml.klz())
+                ToolTip1.SetToolTip(Radio面材１９, ml.kma())
+                ToolTip1.SetToolTip(Radio面材２０, ml.kmb())
             End If
             If YukaBairituChk = False Then
-                Radio火打金１.Text = kmc()
-                Radio火打金２.Text = kmd()
-                Radio火打金３.Text = kme()
-                Radio火打木１.Text = kmf()
-                Radio火打木２.Text = tpz()
-                Radio火打木３.Text = kmg()
-                ToolTip1.SetToolTip(Radio火打金１, kmh())
-                ToolTip1.SetToolTip(Radio火打金２, kmi())
-                ToolTip1.SetToolTip(Radio火打金３, kmj())
-                ToolTip1.SetToolTip(Radio火打木１, kmk())
-                ToolTip1.SetToolTip(Radio火打木２, kml())
-                ToolTip1.SetToolTip(Radio火打木３, kmm())
+                Radio火打金１.Text = ml.kmc()
+                Radio火打金２.Text = ml.kmd()
+                Radio火打金３.Text = ml.kme()
+                Radio火打木１.Text = ml.kmf()
+                Radio火打木２.Text = ml.tpz()
+                Radio火打木３.Text = ml.kmg()
+                ToolTip1.SetToolTip(Radio火打金１, ml.kmh())
+                ToolTip1.SetToolTip(Radio火打金２, ml.kmi())
+                ToolTip1.SetToolTip(Radio火打金３, ml.kmj())
+                ToolTip1.SetToolTip(Radio火打木１, ml.kmk())
+                ToolTip1.SetToolTip(Radio火打木２, ml.kml())
+                ToolTip1.SetToolTip(Radio火打木３, ml.kmm())
             Else
-                Radio火打金１.Text = kmn()
-                Radio火打金２.Text = kmo()
-                Radio火打金３.Text = kmp()
-                ToolTip1.SetToolTip(Radio火打金１, kmq())
-                ToolTip1.SetToolTip(Radio火打金２, kmr())
-                ToolTip1.SetToolTip(Radio火打金３, kms())
+                Radio火打金１.Text = ml.kmn()
+                Radio火打金２.Text = ml.kmo()
+                Radio火打金３.Text = ml.kmp()
+                ToolTip1.SetToolTip(Radio火打金１, ml.kmq())
+                ToolTip1.SetToolTip(Radio火打金２, ml.kmr())
+                ToolTip1.SetToolTip(Radio火打金３, ml.kms())
                 Radio火打木１.Visible = False
                 Radio火打木２.Visible = False
                 Radio火打木３.Visible = False
@@ -1928,31 +1928,31 @@ Partial Public Class zokuseihensyu
                 Radio面材４１.Enabled = False
                 ToolTip1.SetToolTip(Radio面材４１, "")
             Else
-                ToolTip1.SetToolTip(Radio面材４１, TokuYukaSiyo(0, 0) & Ю() & kmt() & Format(TokuYukaSiyo(0, 1), kfa()))
+                ToolTip1.SetToolTip(Radio面材４１, TokuYukaSiyo(0, 0) & ml.Ю() & ml.kmt() & Format(TokuYukaSiyo(0, 1), ml.kfa()))
             End If
             If TokuYukaSiyo(1, 0) = "" Or Val(TokuYukaSiyo(1, 1)) = 0 Then
                 Radio面材４２.Enabled = False
                 ToolTip1.SetToolTip(Radio面材４２, "")
             Else
-                ToolTip1.SetToolTip(Radio面材４２, TokuYukaSiyo(1, 0) & Ю() & kmt() & Format(TokuYukaSiyo(1, 1), kfa()))
+                ToolTip1.SetToolTip(Radio面材４２, TokuYukaSiyo(1, 0) & ml.Ю() & ml.kmt() & Format(TokuYukaSiyo(1, 1), ml.kfa()))
             End If
             If TokuYukaSiyo(2, 0) = "" Or Val(TokuYukaSiyo(2, 1)) = 0 Then
                 Radio面材４３.Enabled = False
                 ToolTip1.SetToolTip(Radio面材４３, "")
             Else
-                ToolTip1.SetToolTip(Radio面材４３, TokuYukaSiyo(2, 0) & Ю() & kmt() & Format(TokuYukaSiyo(2, 1), kfa()))
+                ToolTip1.SetToolTip(Radio面材４３, TokuYukaSiyo(2, 0) & ml.Ю() & ml.kmt() & Format(TokuYukaSiyo(2, 1), ml.kfa()))
             End If
             If TokuYukaSiyo(3, 0) = "" Or Val(TokuYukaSiyo(3, 1)) = 0 Then
                 Radio面材４４.Enabled = False
                 ToolTip1.SetToolTip(Radio面材４４, "")
             Else
-                ToolTip1.SetToolTip(Radio面材４４, TokuYukaSiyo(3, 0) & Ю() & kmt() & Format(TokuYukaSiyo(3, 1), kfa()))
+                ToolTip1.SetToolTip(Radio面材４４, TokuYukaSiyo(3, 0) & ml.Ю() & ml.kmt() & Format(TokuYukaSiyo(3, 1), ml.kfa()))
             End If
             If TokuYukaSiyo(4, 0) = "" Or Val(TokuYukaSiyo(4, 1)) = 0 Then
                 Radio面材４５.Enabled = False
                 ToolTip1.SetToolTip(Radio面材４５, "")
             Else
-                ToolTip1.SetToolTip(Radio面材４５, TokuYukaSiyo(4, 0) & Ю() & kmt() & Format(TokuYukaSiyo(4, 1), kfa()))
+                ToolTip1.SetToolTip(Radio面材４５, TokuYukaSiyo(4, 0) & ml.Ю() & ml.kmt() & Format(TokuYukaSiyo(4, 1), ml.kfa()))
             End If
             ' Type 12 enables Group火打梁 and type 13 enables Group水平構面; other types leave both
             ' groups as they were.
@@ -1966,16 +1966,16 @@ Partial Public Class zokuseihensyu
             ' WorkStyle 112 and ZokuseiHensyuChk 1 both enable Group火打梁 and disable GroupBox25 and
             ' Group水平構面.
             If WorkStyle = 112 Then
-                Me.Text = kmu()
-                Button設定.Text = kmv()
-                ToolTip1.SetToolTip(Button設定, kmw())
+                Me.Text = ml.kmu()
+                Button設定.Text = ml.kmv()
+                ToolTip1.SetToolTip(Button設定, ml.kmw())
                 Group火打梁.Enabled = True
                 GroupBox25.Enabled = False
                 Group水平構面.Enabled = False
             ElseIf ZokuseiHensyuChk = 1 Then
-                Me.Text = kmx()
-                Button設定.Text = kmv()
-                ToolTip1.SetToolTip(Button設定, kmw())
+                Me.Text = ml.kmx()
+                Button設定.Text = ml.kmv()
+                ToolTip1.SetToolTip(Button設定, ml.kmw())
                 Group火打梁.Enabled = True
                 GroupBox25.Enabled = False
                 Group水平構面.Enabled = False
@@ -2022,7 +2022,7 @@ Partial Public Class zokuseihensyu
                 If CadData(WWorkLine, 10) - 1 = 25 Then Radio面材４５.Checked = True
             End If
             ' jze keeps the edited row.
-            jze = WWorkLine
+            読込設定1 = WWorkLine
             Exit Sub
         End If
         If WorkSentakuSyile = 12 Then

@@ -79,7 +79,7 @@ Partial Public Class zokuseihensyu
             ' every tick would overwrite what the user is typing.
             If jza(0) <> WWxx1 Or jza(1) <> WWxx2 Or jza(2) <> WWyy1 Or jza(3) <> WWyy2 Then
                 jza(0) = WWxx1 : jza(1) = WWxx2 : jza(2) = WWyy1 : jza(3) = WWyy2
-                Call tpt()
+                Call 基準位置表示()
                 ' Only type 4 shows the multiplier, spec-load, brace and storey-height controls.
                 ' Type 1 hides them.
                 If CadData(WWorkLine, 0) = 4 Then
@@ -103,9 +103,9 @@ Partial Public Class zokuseihensyu
                     ' 6 of the record itself, not just the text boxes.
                     If Val(CadData(WWorkLine, 5)) > 3.2 Then
                         Text階高変更.Text = Val(CadData(WWorkLine, 5)) * 1000
-                        Label階高壁倍率.Text = Format(Val(CadData(WWorkLine, 6)), 数値モデル)
+                        Label階高壁倍率.Text = Format(Val(CadData(WWorkLine, 6)), ml.җ)
                         If CadData(WWorkLine, 10) = 30 Then
-                            Label階高Ｎ値用.Text = Format(Val(CadData(WWorkLine, 13)), 数値モデル)
+                            Label階高Ｎ値用.Text = Format(Val(CadData(WWorkLine, 13)), ml.җ)
                         End If
                     Else
                         CadData(WWorkLine, 5) = 0
@@ -142,13 +142,13 @@ Partial Public Class zokuseihensyu
                 If WWxx1 = WWxx2 Then
                     Radio基準ＣＵ.Visible = True : Radio基準ＣＭ.Visible = True : Radio基準ＣＤ.Visible = True
                     TextＹ方向長.Enabled = True : TextＸ方向長.Enabled = False : Text斜め軸長.Enabled = False
-                    TextＸ方向増減.Enabled = False : TextＸ方向増減.Text = 数値モデル : TextＹ方向増減.Enabled = True : TextＹ方向増減.Text = 数値モデル : Text斜め軸増減.Enabled = False : Text斜め軸増減.Text = 数値モデル
+                    TextＸ方向増減.Enabled = False : TextＸ方向増減.Text = ml.җ : TextＹ方向増減.Enabled = True : TextＹ方向増減.Text = ml.җ : Text斜め軸増減.Enabled = False : Text斜め軸増減.Text = ml.җ
                     Button1.Enabled = False : Button2.Enabled = True : Button3.Enabled = False : Button4.Enabled = False : Button5.Enabled = True : Button6.Enabled = False
                     Label2.Enabled = False : Label3.Enabled = True : Label性能壁倍率.Enabled = True : Label6.Enabled = True : Label面材.Enabled = False
                 ElseIf WWyy1 = WWyy2 Then
                     Radio基準ＬＭ.Visible = True : Radio基準ＣＭ.Visible = True : Radio基準ＲＭ.Visible = True
                     TextＸ方向長.Enabled = True : TextＹ方向長.Enabled = False : Text斜め軸長.Enabled = False
-                    TextＸ方向増減.Enabled = True : TextＸ方向増減.Text = 数値モデル : TextＹ方向増減.Enabled = False : TextＹ方向増減.Text = 数値モデル : Text斜め軸増減.Enabled = False : Text斜め軸増減.Text = 数値モデル
+                    TextＸ方向増減.Enabled = True : TextＸ方向増減.Text = ml.җ : TextＹ方向増減.Enabled = False : TextＹ方向増減.Text = ml.җ : Text斜め軸増減.Enabled = False : Text斜め軸増減.Text = ml.җ
                     Button1.Enabled = True : Button2.Enabled = False : Button3.Enabled = False : Button4.Enabled = True : Button5.Enabled = False : Button6.Enabled = False
                     Label2.Enabled = True : Label3.Enabled = False : Label性能壁倍率.Enabled = True : Label6.Enabled = True : Label面材.Enabled = False
                 Else
@@ -166,7 +166,7 @@ Partial Public Class zokuseihensyu
                         End If
                     End If
                     TextＸ方向長.Enabled = True : TextＹ方向長.Enabled = True : Text斜め軸長.Enabled = True
-                    TextＸ方向増減.Enabled = True : TextＸ方向増減.Text = 数値モデル : TextＹ方向増減.Enabled = True : TextＹ方向増減.Text = 数値モデル : Text斜め軸増減.Enabled = True : Text斜め軸増減.Text = 数値モデル
+                    TextＸ方向増減.Enabled = True : TextＸ方向増減.Text = ml.җ : TextＹ方向増減.Enabled = True : TextＹ方向増減.Text = ml.җ : Text斜め軸増減.Enabled = True : Text斜め軸増減.Text = ml.җ
                     Button1.Enabled = True : Button2.Enabled = True : Button3.Enabled = True : Button4.Enabled = True : Button5.Enabled = True : Button6.Enabled = True
                     Label2.Enabled = True : Label3.Enabled = True : Label性能壁倍率.Enabled = True : Label6.Enabled = True : Label面材.Enabled = True
                 End If
@@ -176,7 +176,7 @@ Partial Public Class zokuseihensyu
                 ' gives Fix(14.24)/10 = 1.4.
                 jzl = Fix((Math.Sqrt(Math.Abs(WWxx1 - WWxx2) ^ 2 + Math.Abs(WWyy1 - WWyy2) ^ 2) + 0.01) * 10) / 10
                 jzm = WWxx2 - WWxx1 : jzn = WWyy2 - WWyy1
-                Text斜め軸長.Text = Format(jzl, 数値モデル)
+                Text斜め軸長.Text = Format(jzl, ml.җ)
                 ' The diagonal-length button needs a line that is neither horizontal, vertical nor
                 ' zero length.
                 If jzm = 0 Or jzn = 0 Or jzl = 0 Then Button7.Enabled = False Else Button7.Enabled = True
@@ -262,7 +262,7 @@ Line3:          If CadData(WWorkLine, 0) = 4 Then
                             RadioButton特殊壁.Checked = False
                             RadioButton特殊壁.Checked = True
                             RadioButton特殊壁.Visible = True
-                            TextBox1.Visible = True : TextBox1.Text = Format(CadData(WWorkLine, 9), 数値壁基準値)
+                            TextBox1.Visible = True : TextBox1.Text = Format(CadData(WWorkLine, 9), ml.kfa)
                             Label1.Visible = True
 
                             ' Column 11 pairs share a button: 1 or 2, 4 or 5, and 7 or 8. Values
@@ -392,14 +392,14 @@ Line3:          If CadData(WWorkLine, 0) = 4 Then
 
                         ' jzx follows the checked 壁仕様 button. With none checked it keeps its
                         ' previous value.
-                        If Radio壁仕様1.Checked = True Then jzx = 1
-                        If Radio壁仕様2.Checked = True Then jzx = 2
-                        If Radio壁仕様3.Checked = True Then jzx = 3
-                        If Radio壁仕様4.Checked = True Then jzx = 4
-                        If Radio壁仕様5.Checked = True Then jzx = 5
-                        If Radio壁仕様6.Checked = True Then jzx = 6
-                        If Radio壁仕様7.Checked = True Then jzx = 7
-                        If Radio壁仕様8.Checked = True Then jzx = 8
+                        If Radio壁仕様1.Checked = True Then サンプル種選択記憶 = 1
+                        If Radio壁仕様2.Checked = True Then サンプル種選択記憶 = 2
+                        If Radio壁仕様3.Checked = True Then サンプル種選択記憶 = 3
+                        If Radio壁仕様4.Checked = True Then サンプル種選択記憶 = 4
+                        If Radio壁仕様5.Checked = True Then サンプル種選択記憶 = 5
+                        If Radio壁仕様6.Checked = True Then サンプル種選択記憶 = 6
+                        If Radio壁仕様7.Checked = True Then サンプル種選択記憶 = 7
+                        If Radio壁仕様8.Checked = True Then サンプル種選択記憶 = 8
                     End If
                 End If
                 Button終了.Focus()
@@ -433,7 +433,7 @@ Line3:          If CadData(WWorkLine, 0) = 4 Then
                     Group部屋名.Enabled = True
                 Else
                     Button1.Enabled = True : Button4.Enabled = True : Button2.Enabled = True : Button5.Enabled = True : Button3.Enabled = False : Button6.Enabled = False : Button7.Enabled = False
-                    TextＸ方向長.Enabled = True : TextＹ方向長.Enabled = True : TextＸ方向増減.Enabled = True : TextＹ方向増減.Enabled = True : Text斜め軸長.Text = 数値モデル
+                    TextＸ方向長.Enabled = True : TextＹ方向長.Enabled = True : TextＸ方向増減.Enabled = True : TextＹ方向増減.Enabled = True : Text斜め軸長.Text = ml.җ
                     Label2.Enabled = True : Label3.Enabled = True : Label性能壁倍率.Enabled = True : Label6.Enabled = True
                     Group基準点.Enabled = True : Group壁倍率.Enabled = False : Check仕様読込.Enabled = False : Group大きさ.Enabled = True : Group基準座標.Enabled = True
                     Group部屋名.Enabled = True
@@ -442,7 +442,7 @@ Line3:          If CadData(WWorkLine, 0) = 4 Then
                 ' triangle or polygon. Here the centre button is enabled, unlike for lines.
                 If SentakuKaku3Count = 0 And SentakuTakakuYukaCount = 0 And KaitenChk = False Then
                     If SentakuKaku4Count > 0 And KaitenChk = False Then
-                        Call tpt()
+                        Call 基準位置表示()
                     End If
                     Radio基準ＬＵ.Visible = True : Radio基準ＬＭ.Visible = True : Radio基準ＬＤ.Visible = True
                     Radio基準ＣＵ.Visible = True : Radio基準ＣＭ.Visible = True : Radio基準ＣＤ.Visible = True
@@ -501,11 +501,11 @@ Line3:          If CadData(WWorkLine, 0) = 4 Then
                 Else
                     Group基準点.Enabled = True : Group壁倍率.Enabled = False : Check仕様読込.Enabled = False : Group大きさ.Enabled = True : Group基準座標.Enabled = True
                 End If
-                Call tpt()
+                Call 基準位置表示()
                 Radio基準ＬＵ.Visible = True : Radio基準ＬＭ.Visible = True : Radio基準ＬＤ.Visible = True
                 Radio基準ＣＵ.Visible = True : Radio基準ＣＭ.Visible = True : Radio基準ＣＤ.Visible = True
                 Radio基準ＲＵ.Visible = True : Radio基準ＲＭ.Visible = True : Radio基準ＲＤ.Visible = True
-                Text物置高.Text = Format(KoyaTakasa * 1000, 数値モデル)
+                Text物置高.Text = Format(KoyaTakasa * 1000, ml.җ)
                 ' The solar-panel choice is honoured only for KeisanHoho 11 with building-weight
                 ' selection on. Otherwise option 1 is forced and TaiyoPanel is written back to 0.
                 If KeisanHoho = 11 And 建物重量選択Chk = True Then
@@ -521,7 +521,7 @@ Line3:          If CadData(WWorkLine, 0) = 4 Then
             End If
             ' This runs on every tick. The label is rewritten only when its value differs from
             ' MaxKoyaTakasa for the current storey count times 1000.
-            If Val(Label物置最大高.Text) <> MaxKoyaTakasa(Kaisu) * 1000 Then Label物置最大高.Text = Format(MaxKoyaTakasa(Kaisu) * 1000, 数値モデル)
+            If Val(Label物置最大高.Text) <> MaxKoyaTakasa(Kaisu) * 1000 Then Label物置最大高.Text = Format(MaxKoyaTakasa(Kaisu) * 1000, ml.җ)
         ElseIf WorkSentakuSyile = 3 Then
             ' Point elements have one coordinate, so only jza(0) and jza(2) are compared. For type
             ' 6 the visibility lines run on every tick; for types 400 and 8 they run only on
@@ -530,8 +530,8 @@ Line3:          If CadData(WWorkLine, 0) = 4 Then
                 Group基準座標.Visible = True : Group接合金物.Visible = False : Group胴差し柱接合.Visible = False
                 If jza(0) <> WWxx1 Or jza(2) <> WWyy1 Then
                     jza(0) = WWxx1 : jza(2) = WWyy1
-                    TextＸ座標基準.Text = Format(WWxx1, 数値モデル) : TextＹ座標基準.Text = Format(WWyy1, 数値モデル)
-                    TextＸ座標オフセット.Text = 数値モデル : TextＹ座標オフセット.Text = 数値モデル
+                    TextＸ座標基準.Text = Format(WWxx1, ml.җ) : TextＹ座標基準.Text = Format(WWyy1, ml.җ)
+                    TextＸ座標オフセット.Text = ml.җ : TextＹ座標オフセット.Text = ml.җ
                     Group基準座標.Select()
                 End If
 
@@ -559,8 +559,8 @@ Line3:          If CadData(WWorkLine, 0) = 4 Then
                     Group基準座標.Visible = False : Group接合金物.Visible = False : Group胴差し柱接合.Visible = True
                     Label出隅１.Text = "" : Label出隅２.Text = ""
                     ' A corner code of 1 shows 管柱. Every other value shows 間柱.
-                    If CadData(WWorkLine, 9) = 1 Then Label出隅１.Text = 管柱 Else Label出隅１.Text = 間柱
-                    If CadData(WWorkLine, 10) = 1 Then Label出隅２.Text = 管柱 Else Label出隅２.Text = 間柱
+                    If CadData(WWorkLine, 9) = 1 Then Label出隅１.Text = ml.kjb Else Label出隅１.Text = ml.kjc
+                    If CadData(WWorkLine, 10) = 1 Then Label出隅２.Text = ml.kjb Else Label出隅２.Text = ml.kjc
                     ' Codes 1 and 31 select T1, and 2 and 32 select T2. Only 33 selects T3, and
                     ' any other value selects なし.
                     If CadData(WWorkLine, 11) = 1 Or CadData(WWorkLine, 11) = 31 Then
@@ -581,17 +581,17 @@ Line3:          If CadData(WWorkLine, 0) = 4 Then
             ' buttons stay hidden.
             If jza(0) <> WWxx1 Or jza(1) <> WWxx2 Or jza(2) <> WWyy1 Or jza(3) <> WWyy2 Then
                 jza(0) = WWxx1 : jza(1) = WWxx2 : jza(2) = WWyy1 : jza(3) = WWyy2
-                Call tpt()
+                Call 基準位置表示()
                 Radio基準ＬＵ.Visible = False : Radio基準ＬＭ.Visible = False : Radio基準ＬＤ.Visible = False
                 Radio基準ＣＵ.Visible = False : Radio基準ＣＭ.Visible = False : Radio基準ＣＤ.Visible = False
                 Radio基準ＲＵ.Visible = False : Radio基準ＲＭ.Visible = False : Radio基準ＲＤ.Visible = False
                 If WWxx1 = WWxx2 Then
                     Radio基準ＣＵ.Visible = True : Radio基準ＣＭ.Visible = True : Radio基準ＣＤ.Visible = True
-                    TextＸ方向長.Enabled = False : TextＹ方向長.Enabled = True : TextＸ方向増減.Enabled = False : TextＸ方向増減.Text = 数値モデル : TextＹ方向増減.Enabled = True : TextＹ方向増減.Text = 数値モデル
+                    TextＸ方向長.Enabled = False : TextＹ方向長.Enabled = True : TextＸ方向増減.Enabled = False : TextＸ方向増減.Text = ml.җ : TextＹ方向増減.Enabled = True : TextＹ方向増減.Text = ml.җ
                     Button1.Enabled = False : Button2.Enabled = True : Button4.Enabled = False : Button5.Enabled = True
                 ElseIf WWyy1 = WWyy2 Then
                     Radio基準ＣＭ.Visible = True : Radio基準ＬＭ.Visible = True : Radio基準ＲＭ.Visible = True
-                    TextＸ方向長.Enabled = True : TextＹ方向長.Enabled = False : TextＸ方向増減.Enabled = True : TextＸ方向増減.Text = 数値モデル : TextＹ方向増減.Enabled = False : TextＹ方向増減.Text = 数値モデル
+                    TextＸ方向長.Enabled = True : TextＹ方向長.Enabled = False : TextＸ方向増減.Enabled = True : TextＸ方向増減.Text = ml.җ : TextＹ方向増減.Enabled = False : TextＹ方向増減.Text = ml.җ
                     Button1.Enabled = True : Button2.Enabled = False : Button4.Enabled = True : Button5.Enabled = False
                 End If
                 ' Unlike the wall modes, the fallback here is the centre (Kijunten 0). A stored 0
@@ -644,14 +644,14 @@ Line8:          Button終了.Focus()
                 Text区画名称.Text = CadData(WWorkLine, 5)
                 ' Column 11 as "a, b" puts a into 最短距離２ and b into 最短距離１. A single value goes to
                 ' 最短距離２. Zero is shown blank.
-                If InStr(CadData(WWorkLine, 11), 区切り文字) > 0 Then
-                    Text最短距離２.Text = Format(Microsoft.VisualBasic.Left(CadData(WWorkLine, 11), InStr(CadData(WWorkLine, 11), 区切り文字) - 1), 数値モデル)
-                    Text最短距離１.Text = Format(Mid(CadData(WWorkLine, 11), InStr(CadData(WWorkLine, 11), 区切り文字) + 1), 数値モデル)
+                If InStr(CadData(WWorkLine, 11), ml.khh) > 0 Then
+                    Text最短距離２.Text = Format(Microsoft.VisualBasic.Left(CadData(WWorkLine, 11), InStr(CadData(WWorkLine, 11), ml.khh) - 1), ml.җ)
+                    Text最短距離１.Text = Format(Mid(CadData(WWorkLine, 11), InStr(CadData(WWorkLine, 11), ml.khh) + 1), ml.җ)
                     If Val(Text最短距離２.Text) = 0 Then Text最短距離２.Text = ""
                     If Val(Text最短距離１.Text) = 0 Then Text最短距離１.Text = ""
                 Else
                     If Val(CadData(WWorkLine, 11)) > 0 Then
-                        Text最短距離２.Text = Format(CadData(WWorkLine, 11), 数値モデル)
+                        Text最短距離２.Text = Format(CadData(WWorkLine, 11), ml.җ)
                         Text最短距離１.Text = ""
                     Else
                         Text最短距離２.Text = ""
@@ -668,90 +668,90 @@ Line8:          Button終了.Focus()
                 WorkFami2 = CadData(WWorkLine, 12)
                 ' An unset or empty value leaves the distance blank. A value without a separator
                 ' is the distance alone.
-                If WorkFami = 未設定文字 Or WorkFami = "" Then
+                If WorkFami = ml.kfb Or WorkFami = "" Then
                     Textゾーン１補正距離.Text = ""
-                ElseIf InStr(WorkFami, 区切り文字) > 0 Then
-                    Textゾーン１補正距離.Text = Format(Val(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, 区切り文字) - 1)), 数値モデル)
-                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, 区切り文字) + 1)
-                    Text合成ゾーン１種類.Text = Trim(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, 区切り文字) - 1))
-                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, 区切り文字) + 1)
-                    Text合成ゾーン１床倍.Text = Format(Val(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, 区切り文字) - 1)), 数値壁基準値)
+                ElseIf InStr(WorkFami, ml.khh) > 0 Then
+                    Textゾーン１補正距離.Text = Format(Val(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, ml.khh) - 1)), ml.җ)
+                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, ml.khh) + 1)
+                    Text合成ゾーン１種類.Text = Trim(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, ml.khh) - 1))
+                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, ml.khh) + 1)
+                    Text合成ゾーン１床倍.Text = Format(Val(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, ml.khh) - 1)), ml.kfa)
                     If Val(Text合成ゾーン１床倍.Text) = 0 Then Text合成ゾーン１床倍.Text = ""
-                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, 区切り文字) + 1)
-                    Text合成ゾーン１距離.Text = Format(Val(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, 区切り文字) - 1)), 数値モデル)
+                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, ml.khh) + 1)
+                    Text合成ゾーン１距離.Text = Format(Val(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, ml.khh) - 1)), ml.җ)
                     If Val(Text合成ゾーン１距離.Text) = 0 Then Text合成ゾーン１距離.Text = ""
-                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, 区切り文字) + 1)
-                    Text合成ゾーン１床量.Text = Format(Val(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, 区切り文字) - 1)), 数値壁基準値)
+                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, ml.khh) + 1)
+                    Text合成ゾーン１床量.Text = Format(Val(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, ml.khh) - 1)), ml.kfa)
                     If Val(Text合成ゾーン１床量.Text) = 0 Then Text合成ゾーン１床量.Text = ""
 
-                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, 区切り文字) + 1)
-                    Text合成ゾーン３種類.Text = Trim(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, 区切り文字) - 1))
-                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, 区切り文字) + 1)
-                    Text合成ゾーン３床倍.Text = Format(Val(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, 区切り文字) - 1)), 数値壁基準値)
+                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, ml.khh) + 1)
+                    Text合成ゾーン３種類.Text = Trim(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, ml.khh) - 1))
+                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, ml.khh) + 1)
+                    Text合成ゾーン３床倍.Text = Format(Val(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, ml.khh) - 1)), ml.kfa)
                     If Val(Text合成ゾーン３床倍.Text) = 0 Then Text合成ゾーン３床倍.Text = ""
-                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, 区切り文字) + 1)
-                    Text合成ゾーン３距離.Text = Format(Val(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, 区切り文字) - 1)), 数値モデル)
+                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, ml.khh) + 1)
+                    Text合成ゾーン３距離.Text = Format(Val(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, ml.khh) - 1)), ml.җ)
                     If Val(Text合成ゾーン３距離.Text) = 0 Then Text合成ゾーン３距離.Text = ""
-                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, 区切り文字) + 1)
-                    Text合成ゾーン３床量.Text = Format(Val(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, 区切り文字) - 1)), 数値壁基準値)
+                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, ml.khh) + 1)
+                    Text合成ゾーン３床量.Text = Format(Val(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, ml.khh) - 1)), ml.kfa)
                     If Val(Text合成ゾーン３床量.Text) = 0 Then Text合成ゾーン３床量.Text = ""
-                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, 区切り文字) + 1)
-                    Text合成ゾーン１３種類.Text = Trim(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, 区切り文字) - 1))
-                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, 区切り文字) + 1)
-                    Text合成ゾーン１３床倍.Text = Format(Val(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, 区切り文字) - 1)), 数値壁基準値)
+                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, ml.khh) + 1)
+                    Text合成ゾーン１３種類.Text = Trim(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, ml.khh) - 1))
+                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, ml.khh) + 1)
+                    Text合成ゾーン１３床倍.Text = Format(Val(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, ml.khh) - 1)), ml.kfa)
                     If Val(Text合成ゾーン１３床倍.Text) = 0 Then Text合成ゾーン１３床倍.Text = ""
-                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, 区切り文字) + 1)
-                    Text合成ゾーン１３距離.Text = Format(Val(WorkFami2), 数値モデル)
+                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, ml.khh) + 1)
+                    Text合成ゾーン１３距離.Text = Format(Val(WorkFami2), ml.җ)
                     If Val(Text合成ゾーン１３距離.Text) = 0 Then Text合成ゾーン１３距離.Text = ""
 
                 Else
-                    Textゾーン１補正距離.Text = Format(Val(WorkFami), 数値モデル)
+                    Textゾーン１補正距離.Text = Format(Val(WorkFami), ml.җ)
                 End If
                 ' Column 13 has the same layout as column 12, for the zone2 correction distance
                 ' and composite zones 2, 4 and 24.
                 WorkFami = CadData(WWorkLine, 13)
                 WorkFami2 = CadData(WWorkLine, 13)
-                If WorkFami = 未設定文字 Or WorkFami = "" Then
+                If WorkFami = ml.kfb Or WorkFami = "" Then
                     Textゾーン２補正距離.Text = ""
-                ElseIf InStr(WorkFami, 区切り文字) > 0 Then
-                    Textゾーン２補正距離.Text = Format(Val(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, 区切り文字) - 1)), 数値モデル)
-                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, 区切り文字) + 1)
-                    Text合成ゾーン２種類.Text = Trim(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, 区切り文字) - 1))
-                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, 区切り文字) + 1)
-                    Text合成ゾーン２床倍.Text = Format(Val(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, 区切り文字) - 1)), 数値壁基準値)
+                ElseIf InStr(WorkFami, ml.khh) > 0 Then
+                    Textゾーン２補正距離.Text = Format(Val(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, ml.khh) - 1)), ml.җ)
+                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, ml.khh) + 1)
+                    Text合成ゾーン２種類.Text = Trim(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, ml.khh) - 1))
+                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, ml.khh) + 1)
+                    Text合成ゾーン２床倍.Text = Format(Val(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, ml.khh) - 1)), ml.kfa)
                     If Val(Text合成ゾーン２床倍.Text) = 0 Then Text合成ゾーン２床倍.Text = ""
-                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, 区切り文字) + 1)
-                    Text合成ゾーン２距離.Text = Format(Val(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, 区切り文字) - 1)), 数値モデル)
+                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, ml.khh) + 1)
+                    Text合成ゾーン２距離.Text = Format(Val(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, ml.khh) - 1)), ml.җ)
                     If Val(Text合成ゾーン２距離.Text) = 0 Then Text合成ゾーン２距離.Text = ""
-                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, 区切り文字) + 1)
-                    Text合成ゾーン２床量.Text = Format(Val(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, 区切り文字) - 1)), 数値壁基準値)
+                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, ml.khh) + 1)
+                    Text合成ゾーン２床量.Text = Format(Val(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, ml.khh) - 1)), ml.kfa)
                     If Val(Text合成ゾーン２床量.Text) = 0 Then Text合成ゾーン２床量.Text = ""
-                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, 区切り文字) + 1)
-                    Text合成ゾーン４種類.Text = Trim(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, 区切り文字) - 1))
-                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, 区切り文字) + 1)
-                    Text合成ゾーン４床倍.Text = Format(Val(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, 区切り文字) - 1)), 数値壁基準値)
+                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, ml.khh) + 1)
+                    Text合成ゾーン４種類.Text = Trim(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, ml.khh) - 1))
+                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, ml.khh) + 1)
+                    Text合成ゾーン４床倍.Text = Format(Val(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, ml.khh) - 1)), ml.kfa)
                     If Val(Text合成ゾーン４床倍.Text) = 0 Then Text合成ゾーン４床倍.Text = ""
-                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, 区切り文字) + 1)
-                    Text合成ゾーン４距離.Text = Format(Val(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, 区切り文字) - 1)), 数値モデル)
+                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, ml.khh) + 1)
+                    Text合成ゾーン４距離.Text = Format(Val(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, ml.khh) - 1)), ml.җ)
                     If Val(Text合成ゾーン４距離.Text) = 0 Then Text合成ゾーン４距離.Text = ""
-                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, 区切り文字) + 1)
-                    Text合成ゾーン４床量.Text = Format(Val(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, 区切り文字) - 1)), 数値壁基準値)
+                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, ml.khh) + 1)
+                    Text合成ゾーン４床量.Text = Format(Val(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, ml.khh) - 1)), ml.kfa)
                     If Val(Text合成ゾーン４床量.Text) = 0 Then Text合成ゾーン４床量.Text = ""
-                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, 区切り文字) + 1)
-                    Text合成ゾーン２４種類.Text = Trim(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, 区切り文字) - 1))
-                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, 区切り文字) + 1)
-                    Text合成ゾーン２４床倍.Text = Format(Val(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, 区切り文字) - 1)), 数値壁基準値)
+                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, ml.khh) + 1)
+                    Text合成ゾーン２４種類.Text = Trim(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, ml.khh) - 1))
+                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, ml.khh) + 1)
+                    Text合成ゾーン２４床倍.Text = Format(Val(Microsoft.VisualBasic.Left(WorkFami2, InStr(WorkFami2, ml.khh) - 1)), ml.kfa)
                     If Val(Text合成ゾーン２４床倍.Text) = 0 Then Text合成ゾーン２４床倍.Text = ""
-                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, 区切り文字) + 1)
-                    Text合成ゾーン２４距離.Text = Format(Val(WorkFami2), 数値モデル)
+                    WorkFami2 = Mid(WorkFami2, InStr(WorkFami2, ml.khh) + 1)
+                    Text合成ゾーン２４距離.Text = Format(Val(WorkFami2), ml.җ)
                     If Val(Text合成ゾーン２４距離.Text) = 0 Then Text合成ゾーン２４距離.Text = ""
                 Else
-                    Textゾーン２補正距離.Text = Format(Val(WorkFami), 数値モデル)
+                    Textゾーン２補正距離.Text = Format(Val(WorkFami), ml.җ)
                 End If
                 ' Column 14 is "multiplier, type". Without a separator both boxes are blank.
-                If InStr(CadData(WWorkLine, 14), 区切り文字) > 0 Then
-                    Textゾーン１補正床倍.Text = Microsoft.VisualBasic.Left(CadData(WWorkLine, 14), InStr(CadData(WWorkLine, 14), 区切り文字) - 1)
-                    Textゾーン１補正種類.Text = Microsoft.VisualBasic.Mid(CadData(WWorkLine, 14), InStr(CadData(WWorkLine, 14), 区切り文字) + 1)
+                If InStr(CadData(WWorkLine, 14), ml.khh) > 0 Then
+                    Textゾーン１補正床倍.Text = Microsoft.VisualBasic.Left(CadData(WWorkLine, 14), InStr(CadData(WWorkLine, 14), ml.khh) - 1)
+                    Textゾーン１補正種類.Text = Microsoft.VisualBasic.Mid(CadData(WWorkLine, 14), InStr(CadData(WWorkLine, 14), ml.khh) + 1)
                 Else
                     Textゾーン１補正床倍.Text = "" : Textゾーン１補正種類.Text = ""
                 End If
@@ -759,13 +759,13 @@ Line8:          Button終了.Focus()
                 ' Column 15 is "multiplier, type, flag" or "multiplier, type". Only a flag equal
                 ' to ゾーン有効文字 keeps zone 2 enabled when three fields are present. The two-field
                 ' form and a value with no separator both enable zone 2.
-                If InStr(CadData(WWorkLine, 15), 区切り文字) > 0 Then
-                    Textゾーン２補正床倍.Text = Microsoft.VisualBasic.Left(CadData(WWorkLine, 15), InStr(CadData(WWorkLine, 15), 区切り文字) - 1)
-                    WorkFami = Microsoft.VisualBasic.Mid(CadData(WWorkLine, 15), InStr(CadData(WWorkLine, 15), 区切り文字) + 1)
-                    If InStr(WorkFami, 区切り文字) > 0 Then
-                        Textゾーン２補正種類.Text = Microsoft.VisualBasic.Left(WorkFami, InStr(WorkFami, 区切り文字) - 1)
-                        WorkFami = Microsoft.VisualBasic.Mid(WorkFami, InStr(WorkFami, 区切り文字) + 1)
-                        If WorkFami = ゾーン有効文字 Then
+                If InStr(CadData(WWorkLine, 15), ml.khh) > 0 Then
+                    Textゾーン２補正床倍.Text = Microsoft.VisualBasic.Left(CadData(WWorkLine, 15), InStr(CadData(WWorkLine, 15), ml.khh) - 1)
+                    WorkFami = Microsoft.VisualBasic.Mid(CadData(WWorkLine, 15), InStr(CadData(WWorkLine, 15), ml.khh) + 1)
+                    If InStr(WorkFami, ml.khh) > 0 Then
+                        Textゾーン２補正種類.Text = Microsoft.VisualBasic.Left(WorkFami, InStr(WorkFami, ml.khh) - 1)
+                        WorkFami = Microsoft.VisualBasic.Mid(WorkFami, InStr(WorkFami, ml.khh) + 1)
+                        If WorkFami = ml.Γ Then
                             Checkゾーン２.Checked = True
                             Textゾーン２補正距離.Enabled = True
                             Textゾーン２補正床倍.Enabled = True
@@ -809,7 +809,7 @@ Line8:          Button終了.Focus()
                     Label71.Enabled = True
                     Label72.Enabled = True
                 End If
-                Text区画面積.Text = Format(Val(CadData(WWorkLine, 10)), 数値壁基準値)
+                Text区画面積.Text = Format(Val(CadData(WWorkLine, 10)), ml.kfa)
                 Call kao()
                 ' Column 6 selects the direction. Each side sums two spans unless the second pair
                 ' coincides, and the larger side is shown. For example, jzg 0,3640,0,2730 with
@@ -831,8 +831,8 @@ Line8:          Button終了.Focus()
                     Else
                         Label最短距離.Text = jzi(0)
                     End If
-                    Radio壁線方向基点1.Text = 壁線基点名１
-                    Radio壁線方向基点2.Text = 壁線基点名２
+                    Radio壁線方向基点1.Text = ml.kjd
+                    Radio壁線方向基点2.Text = ml.kje
                     Text壁線方向距離変更.Text = Label最短距離.Text
                 ElseIf CadData(WWorkLine, 6) = 2 Then
                     Label区画線間距離.Text = Math.Abs(jzg(0) - jzg(1))
@@ -851,8 +851,8 @@ Line8:          Button終了.Focus()
                     Else
                         Label最短距離.Text = jzj(0)
                     End If
-                    Radio壁線方向基点1.Text = 壁線基点名３
-                    Radio壁線方向基点2.Text = 壁線基点名４
+                    Radio壁線方向基点1.Text = ml.kjf
+                    Radio壁線方向基点2.Text = ml.kjg
                     Text壁線方向距離変更.Text = Label最短距離.Text
                 End If
                 Button呼出.Enabled = True : Button呼出2.Enabled = True
@@ -863,16 +863,16 @@ Line8:          Button終了.Focus()
                 ' reloaded before deciding which loader to call.
                 WorkFami = CadData(WWorkLine, 12)
 
-                If WorkFami = 未設定文字 Or WorkFami = "" Then
+                If WorkFami = ml.kfb Or WorkFami = "" Then
                     Call kau()
-                ElseIf Button呼出2.Text = 呼出2表示１ Then
+                ElseIf Button呼出2.Text = ml.ґ Then
                     i = 1
                     Call kaq()
                 End If
                 ' i records that kaq already ran through the 呼出2 branch, so it is not called a
                 ' second time here.
-                If i = 0 And Button呼出.Text = 呼出表示 Then Call kaq()
-                If Button呼出2.Text = 呼出2表示２ Then Call kar()
+                If i = 0 And Button呼出.Text = ml.ү Then Call kaq()
+                If Button呼出2.Text = ml.ң Then Call kar()
 
                 ' The secondary attribute form is closed whenever a new floor zone is loaded.
                 If ZokuseiHensyu1FormChk = True Then
@@ -887,7 +887,7 @@ Line8:          Button終了.Focus()
             ' branch.
             If jza(0) <> WWxx1 Or jza(1) <> WWxx2 Or jza(2) <> WWyy1 Or jza(3) <> WWyy2 Then
                 jza(0) = WWxx1 : jza(1) = WWxx2 : jza(2) = WWyy1 : jza(3) = WWyy2
-                Call tpt()
+                Call 基準位置表示()
                 Radio基準ＬＵ.Visible = False : Radio基準ＬＭ.Visible = False : Radio基準ＬＤ.Visible = False
                 Radio基準ＣＵ.Visible = False : Radio基準ＣＭ.Visible = False : Radio基準ＣＤ.Visible = False
                 Radio基準ＲＵ.Visible = False : Radio基準ＲＭ.Visible = False : Radio基準ＲＤ.Visible = False
@@ -897,12 +897,12 @@ Line8:          Button終了.Focus()
                 If WWxx1 = WWxx2 Then
                     Radio基準ＣＵ.Visible = True : Radio基準ＣＭ.Visible = True : Radio基準ＣＤ.Visible = True
                     TextＹ方向長.Enabled = True : TextＸ方向長.Enabled = False : Text斜め軸長.Enabled = False
-                    TextＸ方向増減.Enabled = False : TextＸ方向増減.Text = 数値モデル : TextＹ方向増減.Enabled = True : TextＹ方向増減.Text = 数値モデル : Text斜め軸増減.Enabled = False : Text斜め軸増減.Text = 数値モデル
+                    TextＸ方向増減.Enabled = False : TextＸ方向増減.Text = ml.җ : TextＹ方向増減.Enabled = True : TextＹ方向増減.Text = ml.җ : Text斜め軸増減.Enabled = False : Text斜め軸増減.Text = ml.җ
                     Button1.Enabled = False : Button2.Enabled = True : Button3.Enabled = False : Button4.Enabled = False : Button5.Enabled = True : Button6.Enabled = False
                 ElseIf WWyy1 = WWyy2 Then
                     Radio基準ＣＭ.Visible = True : Radio基準ＬＭ.Visible = True : Radio基準ＲＭ.Visible = True
                     TextＸ方向長.Enabled = True : TextＹ方向長.Enabled = False : Text斜め軸長.Enabled = False
-                    TextＸ方向増減.Enabled = True : TextＸ方向増減.Text = 数値モデル : TextＹ方向増減.Enabled = False : TextＹ方向増減.Text = 数値モデル : Text斜め軸増減.Enabled = False : Text斜め軸増減.Text = 数値モデル
+                    TextＸ方向増減.Enabled = True : TextＸ方向増減.Text = ml.җ : TextＹ方向増減.Enabled = False : TextＹ方向増減.Text = ml.җ : Text斜め軸増減.Enabled = False : Text斜め軸増減.Text = ml.җ
                     Button1.Enabled = True : Button2.Enabled = False : Button3.Enabled = False : Button4.Enabled = True : Button5.Enabled = False : Button6.Enabled = False
                 Else
                     If WWyy1 < WWyy2 Then
@@ -919,12 +919,12 @@ Line8:          Button終了.Focus()
                         End If
                     End If
                     TextＸ方向長.Enabled = True : TextＹ方向長.Enabled = True : Text斜め軸長.Enabled = True
-                    TextＸ方向増減.Enabled = True : TextＸ方向増減.Text = 数値モデル : TextＹ方向増減.Enabled = True : TextＹ方向増減.Text = 数値モデル : Text斜め軸増減.Enabled = True : Text斜め軸増減.Text = 数値モデル
+                    TextＸ方向増減.Enabled = True : TextＸ方向増減.Text = ml.җ : TextＹ方向増減.Enabled = True : TextＹ方向増減.Text = ml.җ : Text斜め軸増減.Enabled = True : Text斜め軸増減.Text = ml.җ
                     Button1.Enabled = True : Button2.Enabled = True : Button3.Enabled = True : Button4.Enabled = True : Button5.Enabled = True : Button6.Enabled = True
                 End If
                 jzl = Fix((Math.Sqrt(Math.Abs(WWxx1 - WWxx2) ^ 2 + Math.Abs(WWyy1 - WWyy2) ^ 2) + 0.01) * 10) / 10
                 jzm = WWxx2 - WWxx1 : jzn = WWyy2 - WWyy1
-                Text斜め軸長.Text = Format(jzl, 数値モデル)
+                Text斜め軸長.Text = Format(jzl, ml.җ)
                 If jzm = 0 Or jzn = 0 Or jzl = 0 Then Button7.Enabled = False Else Button7.Enabled = True
                 If Kijunten <> 0 Then
                     If Kijunten = 8 And Radio基準ＬＵ.Enabled = False Then GoTo Line9
@@ -1002,12 +1002,12 @@ Line11:         If CadData(WWorkLine, 10) - 1 = 0 Then RadioButton準壁1.Checke
                 If CadData(WWorkLine, 9) - 1 = 2 Then Radio性能壁腰大.Checked = True
                 If CadData(WWorkLine, 9) - 1 = 3 Then Radio性能壁腰中.Checked = True
                 If CadData(WWorkLine, 9) - 1 = 4 Then Radio性能壁小窓.Checked = True
-                Label性能壁倍率.Text = Format(CadData(WWorkLine, 5), 数値壁倍率)
+                Label性能壁倍率.Text = Format(CadData(WWorkLine, 5), ml.khl)
                 Button終了.Focus()
             End If
         ElseIf WorkSentakuSyile = 11 Then
             ' Mode 11 caches the record index in jze rather than jza.
-            If jze <> WWorkLine Then
+            If 読込設定1 <> WWorkLine Then
                 If CadData(WWorkLine, 0) = 12 Then   '火打
                     Group火打梁.Enabled = True : GroupBox25.Enabled = True : Radio火打金１.Enabled = True : Radio火打金２.Enabled = True : Radio火打金３.Enabled = True
                     Radio火打木１.Enabled = True : Radio火打木２.Enabled = True : Radio火打木３.Enabled = True : Text火打Ｘオフセット.Enabled = True : Text火打Ｙオフセット.Enabled = True
@@ -1044,7 +1044,7 @@ Line11:         If CadData(WWorkLine, 10) - 1 = 0 Then RadioButton準壁1.Checke
                     Radio火打金２.Checked = False : Radio火打金３.Checked = False : Radio火打木１.Checked = False : Radio火打木２.Checked = False : Radio火打木３.Checked = False
                     Radio火打金１.BackColor = Color.FromKnownColor(KnownColor.Control) : Radio火打金２.BackColor = Color.FromKnownColor(KnownColor.Control) : Radio火打金３.BackColor = Color.FromKnownColor(KnownColor.Control)
                     Radio火打木１.BackColor = Color.FromKnownColor(KnownColor.Control) : Radio火打木２.BackColor = Color.FromKnownColor(KnownColor.Control) : Radio火打木３.BackColor = Color.FromKnownColor(KnownColor.Control)
-                    Text火打Ｘオフセット.Text = 数値モデル : Text火打Ｙオフセット.Text = 数値モデル
+                    Text火打Ｘオフセット.Text = ml.җ : Text火打Ｙオフセット.Text = ml.җ
                     Text火打Ｘオフセット.Enabled = False : Text火打Ｙオフセット.Enabled = False
                     Group水平構面.Enabled = True
 
@@ -1090,7 +1090,7 @@ Line11:         If CadData(WWorkLine, 10) - 1 = 0 Then RadioButton準壁1.Checke
                     If CadData(WWorkLine, 10) - 1 = 24 Then Radio面材４４.Checked = True
                     If CadData(WWorkLine, 10) - 1 = 25 Then Radio面材４５.Checked = True
                 End If
-                jze = WWorkLine
+                読込設定1 = WWorkLine
                 Button終了.Focus()
             End If
         ElseIf WorkSentakuSyile = 2 And WorkStyle = 6 Then  '芯、任意線の名前編集
@@ -1099,9 +1099,9 @@ Line11:         If CadData(WWorkLine, 10) - 1 = 0 Then RadioButton準壁1.Checke
                     If maincad.デフォルトToolStripMenuItem.Checked = True Then
                         ' With the default menu item checked or XJikumei 0, the name is the prefix
                         ' plus the number. XJikumei 3 uses the number alone.
-                        WorkFami = Ｘ軸名頭 & SinData(SinWorkLine, 9)
+                        WorkFami = ml.kjh & SinData(SinWorkLine, 9)
                     ElseIf XJikumei = 0 Then
-                        WorkFami = Ｘ軸名頭 & SinData(SinWorkLine, 9)
+                        WorkFami = ml.kjh & SinData(SinWorkLine, 9)
                     ElseIf XJikumei = 3 Then
                         WorkFami = SinData(SinWorkLine, 9)
                     Else
@@ -1112,9 +1112,9 @@ Line11:         If CadData(WWorkLine, 10) - 1 = 0 Then RadioButton準壁1.Checke
                     Label通り芯元.Text = WorkFami
                 ElseIf SinData(SinWorkLine, 0) = 2 Then
                     If maincad.デフォルトToolStripMenuItem.Checked = True Then
-                        WorkFami = Ｙ軸名頭 & SinData(SinWorkLine, 9)
+                        WorkFami = ml.kji & SinData(SinWorkLine, 9)
                     ElseIf YJikumei = 0 Then
-                        WorkFami = Ｙ軸名頭 & SinData(SinWorkLine, 9)
+                        WorkFami = ml.kji & SinData(SinWorkLine, 9)
                     ElseIf YJikumei = 3 Then
                         WorkFami = SinData(SinWorkLine, 9)
                     Else
@@ -1130,7 +1130,7 @@ Line11:         If CadData(WWorkLine, 10) - 1 = 0 Then RadioButton準壁1.Checke
         ElseIf WorkSentakuSyile = 12 Then
             If jza(0) <> WWxx1 Or jza(1) <> WWxx2 Or jza(2) <> WWyy1 Or jza(3) <> WWyy2 Then
                 jza(0) = WWxx1 : jza(1) = WWxx2 : jza(2) = WWyy1 : jza(3) = WWyy2
-                Call tpt()
+                Call 基準位置表示()
                 Radio基準ＬＵ.Visible = False : Radio基準ＬＭ.Visible = False : Radio基準ＬＤ.Visible = False
                 Radio基準ＣＵ.Visible = False : Radio基準ＣＭ.Visible = False : Radio基準ＣＤ.Visible = False
                 Radio基準ＲＵ.Visible = False : Radio基準ＲＭ.Visible = False : Radio基準ＲＤ.Visible = False
@@ -1139,13 +1139,13 @@ Line11:         If CadData(WWorkLine, 10) - 1 = 0 Then RadioButton準壁1.Checke
                 If WWxx1 = WWxx2 Then
                     Radio基準ＣＵ.Visible = True : Radio基準ＣＭ.Visible = True : Radio基準ＣＤ.Visible = True
                     TextＹ方向長.Enabled = True : TextＸ方向長.Enabled = False : Text斜め軸長.Enabled = False
-                    TextＸ方向増減.Enabled = False : TextＸ方向増減.Text = 数値モデル : TextＹ方向増減.Enabled = True : TextＹ方向増減.Text = 数値モデル : Text斜め軸増減.Enabled = False : Text斜め軸増減.Text = 数値モデル
+                    TextＸ方向増減.Enabled = False : TextＸ方向増減.Text = ml.җ : TextＹ方向増減.Enabled = True : TextＹ方向増減.Text = ml.җ : Text斜め軸増減.Enabled = False : Text斜め軸増減.Text = ml.җ
                     Button1.Enabled = False : Button2.Enabled = True : Button3.Enabled = False : Button4.Enabled = False : Button5.Enabled = True : Button6.Enabled = False
                     Label2.Enabled = False : Label3.Enabled = True : Label6.Enabled = True
                 ElseIf WWyy1 = WWyy2 Then
                     Radio基準ＬＭ.Visible = True : Radio基準ＣＭ.Visible = True : Radio基準ＲＭ.Visible = True
                     TextＸ方向長.Enabled = True : TextＹ方向長.Enabled = False : Text斜め軸長.Enabled = False
-                    TextＸ方向増減.Enabled = True : TextＸ方向増減.Text = 数値モデル : TextＹ方向増減.Enabled = False : TextＹ方向増減.Text = 数値モデル : Text斜め軸増減.Enabled = False : Text斜め軸増減.Text = 数値モデル
+                    TextＸ方向増減.Enabled = True : TextＸ方向増減.Text = ml.җ : TextＹ方向増減.Enabled = False : TextＹ方向増減.Text = ml.җ : Text斜め軸増減.Enabled = False : Text斜め軸増減.Text = ml.җ
                     Button1.Enabled = True : Button2.Enabled = False : Button3.Enabled = False : Button4.Enabled = True : Button5.Enabled = False : Button6.Enabled = False
                     Label2.Enabled = True : Label3.Enabled = False : Label6.Enabled = True
                 Else
@@ -1163,13 +1163,13 @@ Line11:         If CadData(WWorkLine, 10) - 1 = 0 Then RadioButton準壁1.Checke
                         End If
                     End If
                     TextＸ方向長.Enabled = True : TextＹ方向長.Enabled = True : Text斜め軸長.Enabled = True
-                    TextＸ方向増減.Enabled = True : TextＸ方向増減.Text = 数値モデル : TextＹ方向増減.Enabled = True : TextＹ方向増減.Text = 数値モデル : Text斜め軸増減.Enabled = True : Text斜め軸増減.Text = 数値モデル
+                    TextＸ方向増減.Enabled = True : TextＸ方向増減.Text = ml.җ : TextＹ方向増減.Enabled = True : TextＹ方向増減.Text = ml.җ : Text斜め軸増減.Enabled = True : Text斜め軸増減.Text = ml.җ
                     Button1.Enabled = True : Button2.Enabled = True : Button3.Enabled = True : Button4.Enabled = True : Button5.Enabled = True : Button6.Enabled = True
                     Label2.Enabled = True : Label3.Enabled = True : Label6.Enabled = True
                 End If
                 jzl = Fix((Math.Sqrt(Math.Abs(WWxx1 - WWxx2) ^ 2 + Math.Abs(WWyy1 - WWyy2) ^ 2) + 0.01) * 10) / 10
                 jzm = WWxx2 - WWxx1 : jzn = WWyy2 - WWyy1
-                Text斜め軸長.Text = Format(jzl, 数値モデル)
+                Text斜め軸長.Text = Format(jzl, ml.җ)
                 If jzm = 0 Or jzn = 0 Or jzl = 0 Then Button7.Enabled = False : Label4.Enabled = False Else Button7.Enabled = True : Label4.Enabled = True
                 If Kijunten <> 0 Then
                     If Kijunten = 8 And Radio基準ＬＵ.Enabled = False Then GoTo Line12
@@ -1252,7 +1252,7 @@ Line14:         Button終了.Focus()
             Group壁仕様.Visible = False
             If jza(0) <> WWxx1 Or jza(1) <> WWxx2 Or jza(2) <> WWyy1 Or jza(3) <> WWyy2 Then
                 jza(0) = WWxx1 : jza(1) = WWxx2 : jza(2) = WWyy1 : jza(3) = WWyy2
-                Call tpt()
+                Call 基準位置表示()
 
                 ' Column 7 value 1 selects 分割. Column 7 and column 8 both equal to 2 select 小梁.
                 ' Anything else selects 大梁.
@@ -1272,13 +1272,13 @@ Line14:         Button終了.Focus()
                 If WWxx1 = WWxx2 Then
                     Radio基準ＣＵ.Visible = True : Radio基準ＣＭ.Visible = True : Radio基準ＣＤ.Visible = True
                     TextＹ方向長.Enabled = True : TextＸ方向長.Enabled = False : Text斜め軸長.Enabled = False
-                    TextＸ方向増減.Enabled = False : TextＸ方向増減.Text = 数値モデル : TextＹ方向増減.Enabled = True : TextＹ方向増減.Text = 数値モデル : Text斜め軸増減.Enabled = False : Text斜め軸増減.Text = 数値モデル
+                    TextＸ方向増減.Enabled = False : TextＸ方向増減.Text = ml.җ : TextＹ方向増減.Enabled = True : TextＹ方向増減.Text = ml.җ : Text斜め軸増減.Enabled = False : Text斜め軸増減.Text = ml.җ
                     Button1.Enabled = False : Button2.Enabled = True : Button3.Enabled = False : Button4.Enabled = False : Button5.Enabled = True : Button6.Enabled = False
                     Label2.Enabled = False : Label3.Enabled = True : Label6.Enabled = True
                 ElseIf WWyy1 = WWyy2 Then
                     Radio基準ＬＭ.Visible = True : Radio基準ＣＭ.Visible = True : Radio基準ＲＭ.Visible = True
                     TextＸ方向長.Enabled = True : TextＹ方向長.Enabled = False : Text斜め軸長.Enabled = False
-                    TextＸ方向増減.Enabled = True : TextＸ方向増減.Text = 数値モデル : TextＹ方向増減.Enabled = False : TextＹ方向増減.Text = 数値モデル : Text斜め軸増減.Enabled = False : Text斜め軸増減.Text = 数値モデル
+                    TextＸ方向増減.Enabled = True : TextＸ方向増減.Text = ml.җ : TextＹ方向増減.Enabled = False : TextＹ方向増減.Text = ml.җ : Text斜め軸増減.Enabled = False : Text斜め軸増減.Text = ml.җ
                     Button1.Enabled = True : Button2.Enabled = False : Button3.Enabled = False : Button4.Enabled = True : Button5.Enabled = False : Button6.Enabled = False
                     Label2.Enabled = True : Label3.Enabled = False : Label6.Enabled = True
                 Else
@@ -1296,13 +1296,13 @@ Line14:         Button終了.Focus()
                         End If
                     End If
                     TextＸ方向長.Enabled = True : TextＹ方向長.Enabled = True : Text斜め軸長.Enabled = True
-                    TextＸ方向増減.Enabled = True : TextＸ方向増減.Text = 数値モデル : TextＹ方向増減.Enabled = True : TextＹ方向増減.Text = 数値モデル : Text斜め軸増減.Enabled = True : Text斜め軸増減.Text = 数値モデル
+                    TextＸ方向増減.Enabled = True : TextＸ方向増減.Text = ml.җ : TextＹ方向増減.Enabled = True : TextＹ方向増減.Text = ml.җ : Text斜め軸増減.Enabled = True : Text斜め軸増減.Text = ml.җ
                     Button1.Enabled = True : Button2.Enabled = True : Button3.Enabled = True : Button4.Enabled = True : Button5.Enabled = True : Button6.Enabled = True
                     Label2.Enabled = True : Label3.Enabled = True : Label6.Enabled = True
                 End If
                 jzl = Fix((Math.Sqrt(Math.Abs(WWxx1 - WWxx2) ^ 2 + Math.Abs(WWyy1 - WWyy2) ^ 2) + 0.01) * 10) / 10
                 jzm = WWxx2 - WWxx1 : jzn = WWyy2 - WWyy1
-                Text斜め軸長.Text = Format(jzl, 数値モデル)
+                Text斜め軸長.Text = Format(jzl, ml.җ)
                 If jzm = 0 Or jzn = 0 Or jzl = 0 Then Button7.Enabled = False Else Button7.Enabled = True
                 If Kijunten <> 0 Then
                     If Kijunten = 8 And Radio基準ＬＵ.Enabled = False Then GoTo Line15
@@ -1395,15 +1395,15 @@ Line17:         Button終了.Focus()
         If WorkStyle <> 35 Then
             Dim 基準点座標(2) As Integer
             Dim 基準点ペン As Pen = New Pen(ColorTranslator.FromOle(RGB(0, 0, 255)))
-            jzs = maincad.main_bord.CreateGraphics()
-            jzt = maincad.main_bord.Width
-            jzu = maincad.main_bord.Height
+            図面描画Graphics = maincad.main_bord.CreateGraphics()
+            X軸方向計数 = maincad.main_bord.Width
+            Y軸方向計数 = maincad.main_bord.Height
             ' The origin moves to the board centre plus GentenX/GentenY fractions of its size. For
             ' a width of 800 and GentenX 0.1 that is 400+80=480.
-            jzs.TranslateTransform(CSng(jzt / 2 + jzt * GentenX), CSng(jzu / 2 + jzu * GentenY))
+            図面描画Graphics.TranslateTransform(CSng(X軸方向計数 / 2 + X軸方向計数 * GentenX), CSng(Y軸方向計数 / 2 + Y軸方向計数 * GentenY))
             ' The negative Y scale makes model Y increase upward. The pen width and circle size
             ' below are in model units.
-            jzs.ScaleTransform(CSng(scaleFactor), CSng(-scaleFactor))
+            図面描画Graphics.ScaleTransform(CSng(scaleFactor), CSng(-scaleFactor))
             基準点座標(1) = Int(Val(TextＸ座標基準.Text))
             基準点座標(2) = Int(Val(TextＹ座標基準.Text))
             基準点ペン.Width = 50
@@ -1411,7 +1411,7 @@ Line17:         Button終了.Focus()
             ' gives 0 and puts the marker at the origin. The circle is 100 across and centred on
             ' the point, and is skipped while rotating.
             If KaitenChk = False Then
-                jzs.DrawEllipse(基準点ペン, 基準点座標(1) - 50, 基準点座標(2) - 50, 100, 100)
+                図面描画Graphics.DrawEllipse(基準点ペン, 基準点座標(1) - 50, 基準点座標(2) - 50, 100, 100)
             End If
         End If
     End Sub

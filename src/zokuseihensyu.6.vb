@@ -43,7 +43,7 @@ Partial Public Class zokuseihensyu
             Else
                 ' The old marker is painted over only when the shown point is no longer the
                 ' midpoint.
-                If (TextＸ座標基準.Text <> Format((WWxx1 + WWxx2) / 2, セル)) Or (TextＹ座標基準.Text <> Format((WWyy1 + WWyy2) / 2, セル)) Then
+                If (TextＸ座標基準.Text <> Format((WWxx1 + WWxx2) / 2, ml.җ)) Or (TextＹ座標基準.Text <> Format((WWyy1 + WWyy2) / 2, ml.җ)) Then
                     Aperture = New System.Drawing.Pen(ColorTranslator.FromOle(RGB(255, 255, 255)))
                     Aperture.Width = 50
                     ' The pen is centred on the 100-unit circle of radius 50, so a width of 50
@@ -77,93 +77,93 @@ Partial Public Class zokuseihensyu
                 Case 0
                     ' Lengths are the same in every case. For (100,40)-(300,10), they are 200 and
                     ' 30, and Case 0 gives the centre (200,25).
-                    TextＸ方向長.Text = Format(Math.Abs(WWxx1 - WWxx2), セル)
-                    TextＹ方向長.Text = Format(Math.Abs(WWyy1 - WWyy2), セル)
-                    TextＸ座標基準.Text = Format((WWxx1 + WWxx2) / 2, セル)
-                    TextＹ座標基準.Text = Format((WWyy1 + WWyy2) / 2, セル)
+                    TextＸ方向長.Text = Format(Math.Abs(WWxx1 - WWxx2), ml.җ)
+                    TextＹ方向長.Text = Format(Math.Abs(WWyy1 - WWyy2), ml.җ)
+                    TextＸ座標基準.Text = Format((WWxx1 + WWxx2) / 2, ml.җ)
+                    TextＹ座標基準.Text = Format((WWyy1 + WWyy2) / 2, ml.җ)
                 Case 1
-                    TextＸ方向長.Text = Format(Math.Abs(WWxx1 - WWxx2), セル)
-                    TextＹ方向長.Text = Format(Math.Abs(WWyy1 - WWyy2), セル)
-                    TextＸ座標基準.Text = Format((WWxx1 + WWxx2) / 2, セル)
-                    TextＹ座標基準.Text = Format(WWyy2, セル)
+                    TextＸ方向長.Text = Format(Math.Abs(WWxx1 - WWxx2), ml.җ)
+                    TextＹ方向長.Text = Format(Math.Abs(WWyy1 - WWyy2), ml.җ)
+                    TextＸ座標基準.Text = Format((WWxx1 + WWxx2) / 2, ml.җ)
+                    TextＹ座標基準.Text = Format(WWyy2, ml.җ)
                 Case 2
-                    TextＸ方向長.Text = Format(Math.Abs(WWxx1 - WWxx2), セル)
-                    TextＹ方向長.Text = Format(Math.Abs(WWyy1 - WWyy2), セル)
-                    TextＸ座標基準.Text = Format((WWxx1 + WWxx2) / 2, セル)
-                    TextＹ座標基準.Text = Format(WWyy1, セル)
+                    TextＸ方向長.Text = Format(Math.Abs(WWxx1 - WWxx2), ml.җ)
+                    TextＹ方向長.Text = Format(Math.Abs(WWyy1 - WWyy2), ml.җ)
+                    TextＸ座標基準.Text = Format((WWxx1 + WWxx2) / 2, ml.җ)
+                    TextＹ座標基準.Text = Format(WWyy1, ml.җ)
                 Case 3
-                    TextＸ方向長.Text = Format(Math.Abs(WWxx1 - WWxx2), セル)
-                    TextＹ方向長.Text = Format(Math.Abs(WWyy1 - WWyy2), セル)
-                    TextＸ座標基準.Text = Format(WWxx1, セル)
-                    TextＹ座標基準.Text = Format((WWyy1 + WWyy2) / 2, セル)
+                    TextＸ方向長.Text = Format(Math.Abs(WWxx1 - WWxx2), ml.җ)
+                    TextＹ方向長.Text = Format(Math.Abs(WWyy1 - WWyy2), ml.җ)
+                    TextＸ座標基準.Text = Format(WWxx1, ml.җ)
+                    TextＹ座標基準.Text = Format((WWyy1 + WWyy2) / 2, ml.җ)
                 Case 4
-                    TextＸ方向長.Text = Format(Math.Abs(WWxx1 - WWxx2), セル)
-                    TextＹ方向長.Text = Format(Math.Abs(WWyy1 - WWyy2), セル)
-                    TextＸ座標基準.Text = Format(WWxx2, セル)
-                    TextＹ座標基準.Text = Format((WWyy1 + WWyy2) / 2, セル)
+                    TextＸ方向長.Text = Format(Math.Abs(WWxx1 - WWxx2), ml.җ)
+                    TextＹ方向長.Text = Format(Math.Abs(WWyy1 - WWyy2), ml.җ)
+                    TextＸ座標基準.Text = Format(WWxx2, ml.җ)
+                    TextＹ座標基準.Text = Format((WWyy1 + WWyy2) / 2, ml.җ)
                 Case 5
-                    TextＸ方向長.Text = Format(Math.Abs(WWxx1 - WWxx2), セル)
-                    TextＹ方向長.Text = Format(Math.Abs(WWyy1 - WWyy2), セル)
-                    TextＸ座標基準.Text = Format(WWxx2, セル)
-                    TextＹ座標基準.Text = Format(WWyy2, セル)
+                    TextＸ方向長.Text = Format(Math.Abs(WWxx1 - WWxx2), ml.җ)
+                    TextＹ方向長.Text = Format(Math.Abs(WWyy1 - WWyy2), ml.җ)
+                    TextＸ座標基準.Text = Format(WWxx2, ml.җ)
+                    TextＹ座標基準.Text = Format(WWyy2, ml.җ)
                 Case 6
-                    TextＸ方向長.Text = Format(Math.Abs(WWxx1 - WWxx2), セル)
-                    TextＹ方向長.Text = Format(Math.Abs(WWyy1 - WWyy2), セル)
+                    TextＸ方向長.Text = Format(Math.Abs(WWxx1 - WWxx2), ml.җ)
+                    TextＹ方向長.Text = Format(Math.Abs(WWyy1 - WWyy2), ml.җ)
                     ' Type 0 whose CadData(WWorkLine, 0) is 1 falls through to the Y-ordered
                     ' choice below.
                     If ((WorkSentakuSyile = 0) And CadData(WWorkLine, 0) <> 1) Or (WorkSentakuSyile = 6) Or (WorkSentakuSyile = 10) Then
                         If (WWorkLine <> 0) Then
-                            TextＸ座標基準.Text = Format(WWxx2, セル)
-                            TextＹ座標基準.Text = Format(WWyy2, セル)
+                            TextＸ座標基準.Text = Format(WWxx2, ml.җ)
+                            TextＹ座標基準.Text = Format(WWyy2, ml.җ)
                         Else
-                            TextＸ座標基準.Text = Format(WWxx2, セル)
-                            TextＹ座標基準.Text = Format(WWyy1, セル)
+                            TextＸ座標基準.Text = Format(WWxx2, ml.җ)
+                            TextＹ座標基準.Text = Format(WWyy1, ml.җ)
                         End If
                     Else
                         ' This takes the endpoint with the smaller Y, or the second endpoint on a
                         ' tie.
                         If (WWyy2 > WWyy1) Then
-                            TextＸ座標基準.Text = Format(WWxx1, セル)
-                            TextＹ座標基準.Text = Format(WWyy1, セル)
+                            TextＸ座標基準.Text = Format(WWxx1, ml.җ)
+                            TextＹ座標基準.Text = Format(WWyy1, ml.җ)
                         Else
-                            TextＸ座標基準.Text = Format(WWxx2, セル)
-                            TextＹ座標基準.Text = Format(WWyy2, セル)
+                            TextＸ座標基準.Text = Format(WWxx2, ml.җ)
+                            TextＹ座標基準.Text = Format(WWyy2, ml.җ)
                         End If
                     End If
                 Case 7
-                    TextＸ方向長.Text = Format(Math.Abs(WWxx1 - WWxx2), セル)
-                    TextＹ方向長.Text = Format(Math.Abs(WWyy1 - WWyy2), セル)
-                    TextＸ座標基準.Text = Format(WWxx1, セル)
-                    TextＹ座標基準.Text = Format(WWyy1, セル)
+                    TextＸ方向長.Text = Format(Math.Abs(WWxx1 - WWxx2), ml.җ)
+                    TextＹ方向長.Text = Format(Math.Abs(WWyy1 - WWyy2), ml.җ)
+                    TextＸ座標基準.Text = Format(WWxx1, ml.җ)
+                    TextＹ座標基準.Text = Format(WWyy1, ml.җ)
                 Case 8
-                    TextＸ方向長.Text = Format(Math.Abs(WWxx1 - WWxx2), セル)
-                    TextＹ方向長.Text = Format(Math.Abs(WWyy1 - WWyy2), セル)
+                    TextＸ方向長.Text = Format(Math.Abs(WWxx1 - WWxx2), ml.җ)
+                    TextＹ方向長.Text = Format(Math.Abs(WWyy1 - WWyy2), ml.җ)
                     If ((WorkSentakuSyile = 0) And CadData(WWorkLine, 0) <> 1) Or (WorkSentakuSyile = 6) Or (WorkSentakuSyile = 10) Then
                         If (WWorkLine <> 0) Then
-                            TextＸ座標基準.Text = Format(WWxx1, セル)
-                            TextＹ座標基準.Text = Format(WWyy1, セル)
+                            TextＸ座標基準.Text = Format(WWxx1, ml.җ)
+                            TextＹ座標基準.Text = Format(WWyy1, ml.җ)
                         Else
-                            TextＸ座標基準.Text = Format(WWxx1, セル)
-                            TextＹ座標基準.Text = Format(WWyy2, セル)
+                            TextＸ座標基準.Text = Format(WWxx1, ml.җ)
+                            TextＹ座標基準.Text = Format(WWyy2, ml.җ)
                         End If
                     Else
                         ' This takes the endpoint with the larger Y, or the first endpoint on a
                         ' tie.
                         If (WWyy2 > WWyy1) Then
-                            TextＸ座標基準.Text = Format(WWxx2, セル)
-                            TextＹ座標基準.Text = Format(WWyy2, セル)
+                            TextＸ座標基準.Text = Format(WWxx2, ml.җ)
+                            TextＹ座標基準.Text = Format(WWyy2, ml.җ)
                         Else
-                            TextＸ座標基準.Text = Format(WWxx1, セル)
-                            TextＹ座標基準.Text = Format(WWyy1, セル)
+                            TextＸ座標基準.Text = Format(WWxx1, ml.җ)
+                            TextＹ座標基準.Text = Format(WWyy1, ml.җ)
                         End If
                     End If
             End Select
             ' Each field is reset to セル, the same string passed to Format above.
-            TextＸ座標オフセット.Text = セル
-            TextＹ座標オフセット.Text = セル
-            TextＸ方向増減.Text = セル
-            TextＹ方向増減.Text = セル
-            Text斜め軸増減.Text = セル
+            TextＸ座標オフセット.Text = ml.җ
+            TextＹ座標オフセット.Text = ml.җ
+            TextＸ方向増減.Text = ml.җ
+            TextＹ方向増減.Text = ml.җ
+            Text斜め軸増減.Text = ml.җ
             Aperture = New System.Drawing.Pen(ColorTranslator.FromOle(RGB(0, 0, 255)))
             ' These read the reference point just written, not the one read before the Select.
             a(1) = Int(Val(TextＸ座標基準.Text))

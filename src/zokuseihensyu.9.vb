@@ -54,14 +54,14 @@ Partial Public Class zokuseihensyu
         ' sets 壁倍表示Chk to True.
         If ma.mh.壁倍表示Chk = False Then
             If ma.mh.表示Count = 0 Then
-                jyx = CallByName(sender, ma.ml.kff(), CallType.Get) '表示壁倍率
-                jyy = Label階高壁倍率.Text
-                jyz = Label階高Ｎ値用.Text
+                当方形記憶数 = CallByName(sender, ma.ml.kff(), CallType.Get) '表示壁倍率
+                井桁段違い記憶 = Label階高壁倍率.Text
+                切片梁間通し記憶 = Label階高Ｎ値用.Text
                 ma.mh.表示Count = 1
             Else
-                jyx = CallByName(sender, ma.ml.kff(), CallType.Get) '表示壁倍率
-                jyy = Label階高壁倍率.Text
-                jyz = Label階高Ｎ値用.Text
+                当方形記憶数 = CallByName(sender, ma.ml.kff(), CallType.Get) '表示壁倍率
+                井桁段違い記憶 = Label階高壁倍率.Text
+                切片梁間通し記憶 = Label階高Ｎ値用.Text
                 ma.mh.壁倍表示Chk = True
             End If
         Else
@@ -70,9 +70,9 @@ Partial Public Class zokuseihensyu
             ma.mh.表示Count = 0
             ' A matching value restores the two labels from jyy and jyz. Any other value blanks
             ' both labels.
-            If jyx = CallByName(sender, ma.ml.kff(), CallType.Get) Then
-                Label階高壁倍率.Text = jyy
-                Label階高Ｎ値用.Text = jyz
+            If 当方形記憶数 = CallByName(sender, ma.ml.kff(), CallType.Get) Then
+                Label階高壁倍率.Text = 井桁段違い記憶
+                Label階高Ｎ値用.Text = 切片梁間通し記憶
             Else
                 Label階高壁倍率.Text = ""
                 Label階高Ｎ値用.Text = ""
@@ -626,7 +626,7 @@ Partial Public Class zokuseihensyu
             ' SutiNyurokuData(15) here even though Group筋かい stays hidden on this path.
             Case 41 To 60
                 '梁・その他
-                jzo = CallByName(sender, ma.ml.kff(), CallType.Get) - 41
+                基準線名称右下 = CallByName(sender, ma.ml.kff(), CallType.Get) - 41
                 ma.mh.KabeColor = 20
                 If ma.mh.WorkSentakuSyile = 1 And ma.mh.WorkStyle = 35 Then
                     If ma.mh.SutiNyurokuData(15) = 0 Then
@@ -724,9 +724,9 @@ Partial Public Class zokuseihensyu
         If ma.mh.SutiNyurokuData(5) < 10 Then
             If ma.mh.TutiKABEBairituChk = False Then
                 If maincad.Radio軸組工法.Checked = True Then
-                    y() '筋交数のチェックの為、指摘をしない
+                    壁仕様リスト表示() '筋交数のチェックの為、指摘をしない
                 Else
-                    壁仕様チェック()
+                    WakuKabeSiyoHyoji()
                 End If
             Else
                 ' With TutiKABEBairituChk True the findings list is emptied and hidden instead of
@@ -740,7 +740,7 @@ Partial Public Class zokuseihensyu
             ListBox8.Visible = False
         Else
             ' Special walls and any value above 60 go to z().
-            z()
+            KabeSiyoHyoji()
         End If
         '**************************************************
 
