@@ -10,6 +10,8 @@ Partial Public Class zokuseihensyu
     Private jzl
     Private jzm
     Private jzn
+    ' Set when a mouse click gave a text box the focus, so its MouseDown selects the text again.
+    Private MustSelectAll As Boolean
 
     '壁可変グループチェック
     Private Sub CheckBox1_CheckedChanged(ByVal aa As System.Object, ByVal ab As System.EventArgs) Handles CheckBox1.CheckedChanged
@@ -393,6 +395,126 @@ ERR_SUB:
             CType(255, Byte), Integer))
         End If
 
+    End Sub
+
+    ''' <summary>
+    ''' Selects the whole text of a box when it gets the focus, so a typed value replaces the old one.
+    ''' A mouse click that gave the focus puts the caret back after Enter, so MouseDown selects
+    ''' once more (the pair of zokuseihensyu1.vb テキスト選択処理 and テキスト選択_MouseDown).
+    ''' </summary>
+    Private Sub テキスト選択処理(ByVal sender As Object, ByVal e As EventArgs) Handles _
+            TextBox1.Enter, Textゾーン１補正床倍.Enter, Textゾーン１補正種類.Enter, Textゾーン１補正距離.Enter, _
+            Textゾーン２補正床倍.Enter, Textゾーン２補正種類.Enter, Textゾーン２補正距離.Enter, Text任意軸名.Enter, _
+            Text区画名称.Enter, Text区画面積.Enter, Text合成ゾーン１床倍.Enter, Text合成ゾーン１床量.Enter, _
+            Text合成ゾーン１種類.Enter, Text合成ゾーン１距離.Enter, Text合成ゾーン１３床倍.Enter, Text合成ゾーン１３種類.Enter, _
+            Text合成ゾーン１３距離.Enter, Text合成ゾーン２床倍.Enter, Text合成ゾーン２床量.Enter, Text合成ゾーン２種類.Enter, _
+            Text合成ゾーン２距離.Enter, Text合成ゾーン２４床倍.Enter, Text合成ゾーン２４種類.Enter, Text合成ゾーン２４距離.Enter, _
+            Text合成ゾーン３床倍.Enter, Text合成ゾーン３床量.Enter, Text合成ゾーン３種類.Enter, Text合成ゾーン３距離.Enter, _
+            Text合成ゾーン４床倍.Enter, Text合成ゾーン４床量.Enter, Text合成ゾーン４種類.Enter, Text合成ゾーン４距離.Enter, _
+            Text回転角度.Enter, Text壁線方向距離変更.Enter, Text斜め軸増減.Enter, Text斜め軸長.Enter, _
+            Text最短距離１.Enter, Text最短距離２.Enter, Text火打Ｘオフセット.Enter, Text火打Ｙオフセット.Enter, _
+            Text物置高.Enter, TextＸ座標オフセット.Enter, TextＸ座標基準.Enter, TextＸ方向増減.Enter, _
+            TextＸ方向長.Enter, TextＹ座標オフセット.Enter, TextＹ座標基準.Enter, TextＹ方向増減.Enter, _
+            TextＹ方向長.Enter
+        DirectCast(sender, TextBox).SelectAll()
+        If Control.MouseButtons <> Windows.Forms.MouseButtons.None Then
+            MustSelectAll = True
+        End If
+    End Sub
+
+    Private Sub テキスト選択_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles _
+            TextBox1.MouseDown, Textゾーン１補正床倍.MouseDown, Textゾーン１補正種類.MouseDown, Textゾーン１補正距離.MouseDown, _
+            Textゾーン２補正床倍.MouseDown, Textゾーン２補正種類.MouseDown, Textゾーン２補正距離.MouseDown, Text任意軸名.MouseDown, _
+            Text区画名称.MouseDown, Text区画面積.MouseDown, Text合成ゾーン１床倍.MouseDown, Text合成ゾーン１床量.MouseDown, _
+            Text合成ゾーン１種類.MouseDown, Text合成ゾーン１距離.MouseDown, Text合成ゾーン１３床倍.MouseDown, Text合成ゾーン１３種類.MouseDown, _
+            Text合成ゾーン１３距離.MouseDown, Text合成ゾーン２床倍.MouseDown, Text合成ゾーン２床量.MouseDown, Text合成ゾーン２種類.MouseDown, _
+            Text合成ゾーン２距離.MouseDown, Text合成ゾーン２４床倍.MouseDown, Text合成ゾーン２４種類.MouseDown, Text合成ゾーン２４距離.MouseDown, _
+            Text合成ゾーン３床倍.MouseDown, Text合成ゾーン３床量.MouseDown, Text合成ゾーン３種類.MouseDown, Text合成ゾーン３距離.MouseDown, _
+            Text合成ゾーン４床倍.MouseDown, Text合成ゾーン４床量.MouseDown, Text合成ゾーン４種類.MouseDown, Text合成ゾーン４距離.MouseDown, _
+            Text回転角度.MouseDown, Text壁線方向距離変更.MouseDown, Text斜め軸増減.MouseDown, Text斜め軸長.MouseDown, _
+            Text最短距離１.MouseDown, Text最短距離２.MouseDown, Text火打Ｘオフセット.MouseDown, Text火打Ｙオフセット.MouseDown, _
+            Text物置高.MouseDown, TextＸ座標オフセット.MouseDown, TextＸ座標基準.MouseDown, TextＸ方向増減.MouseDown, _
+            TextＸ方向長.MouseDown, TextＹ座標オフセット.MouseDown, TextＹ座標基準.MouseDown, TextＹ方向増減.MouseDown, _
+            TextＹ方向長.MouseDown
+        If MustSelectAll = True Then
+            DirectCast(sender, TextBox).SelectAll()
+            MustSelectAll = False
+        End If
+    End Sub
+
+    '設定
+    Private Sub Button設定_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button設定.Click
+        ' In numeric input (WorkStyle 35) the dialog stays open beside the board: the shape from
+        ' the size, base and angle boxes is stored for the board to place. Elsewhere the choices
+        ' are already applied by the handlers above, and closing runs the clean-up in b.
+        If ma.mh.WorkStyle = 35 Then
+            kaf()
+        Else
+            Me.Close()
+        End If
+    End Sub
+
+    '終了
+    Private Sub Button終了_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button終了.Click
+        Me.Close()
+    End Sub
+
+    '計算：大きさ・基準座標・回転角度から四隅の座標を求める
+    Private Sub Button計算_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button計算.Click
+        kaf()
+    End Sub
+
+    '呼出：床倍率合成の区画を読み出して合成欄を開く
+    Private Sub Button呼出_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button呼出.Click
+        kaq()
+    End Sub
+
+    '合成：ゾーン１と３、ゾーン２と４を合わせる
+    Private Sub Button合成_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button合成.Click
+        ' The distances add, and the ratio is the summed amounts over the summed distance, since
+        ' each amount is ratio times distance over 1000 (Text合成ゾーン_TextChanged). Zones with
+        ' no distance leave the combined boxes blank.
+        Dim d As Double
+        d = Val(Text合成ゾーン１距離.Text) + Val(Text合成ゾーン３距離.Text)
+        If d > 0 Then
+            Text合成ゾーン１３距離.Text = Format(d, ml.җ)
+            Text合成ゾーン１３床倍.Text = Format((Val(Text合成ゾーン１床量.Text) + Val(Text合成ゾーン３床量.Text)) * 1000 / d, ml.kfa)
+        Else
+            Text合成ゾーン１３距離.Text = ""
+            Text合成ゾーン１３床倍.Text = ""
+        End If
+        d = Val(Text合成ゾーン２距離.Text) + Val(Text合成ゾーン４距離.Text)
+        If d > 0 Then
+            Text合成ゾーン２４距離.Text = Format(d, ml.җ)
+            Text合成ゾーン２４床倍.Text = Format((Val(Text合成ゾーン２床量.Text) + Val(Text合成ゾーン４床量.Text)) * 1000 / d, ml.kfa)
+        Else
+            Text合成ゾーン２４距離.Text = ""
+            Text合成ゾーン２４床倍.Text = ""
+        End If
+    End Sub
+
+    '転写：合成結果を補正欄へ写す
+    Private Sub Button転写_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button転写.Click
+        ' Zones 1 and 3 combined correct zone 1, zones 2 and 4 combined correct zone 2.
+        Textゾーン１補正種類.Text = Text合成ゾーン１３種類.Text
+        Textゾーン１補正床倍.Text = Text合成ゾーン１３床倍.Text
+        Textゾーン１補正距離.Text = Text合成ゾーン１３距離.Text
+        Textゾーン２補正種類.Text = Text合成ゾーン２４種類.Text
+        Textゾーン２補正床倍.Text = Text合成ゾーン２４床倍.Text
+        Textゾーン２補正距離.Text = Text合成ゾーン２４距離.Text
+    End Sub
+
+    '数値計算変更：区画の火打本数・負担面積・床倍率を計算し直す
+    Private Sub Button数値計算変更_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button数値計算変更.Click
+        床区画情報表示()
+    End Sub
+
+    ' The second attribute dialog follows this one, as Bm places it.
+    Private Sub zokuseihensyu_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Move
+        If mh.ZokuseiHensyu1FormChk Then
+            zokuseihensyu1.Left = Me.Left + Me.Width + 10
+            zokuseihensyu1.Top = Me.Top
+        End If
     End Sub
 
 End Class

@@ -307,4 +307,41 @@ End Sub
 
     End Sub
 
+    ''' <summary>
+    ''' Takes the outline of the zone lines that HekiKukakuSen代入 collected in hekisenZahyo:
+    ''' rinkaku1 and rinkaku2 get the lowest and highest X and Y of their ends, and rinkaku0(1) and
+    ''' rinkaku0(2) the lowest and highest coordinate across the zones (X for YukaKukakuHoko 1, Y
+    ''' for 2), the two sides that Button床区画線変更 measures from.
+    ''' </summary>
+    Private Sub kat()
+        Dim f As Integer
+        Dim n As Integer
+        ReDim rinkaku0(2)
+        ReDim rinkaku1(1)
+        ReDim rinkaku2(1)
+        rinkaku0(1) = 0 : rinkaku0(2) = 0
+        rinkaku1(0) = 0 : rinkaku1(1) = 0
+        rinkaku2(0) = 0 : rinkaku2(1) = 0
+        n = HekisenNO
+        If n > 4 Then n = 4
+        For f = 1 To n
+            If f = 1 Then
+                rinkaku1(0) = Math.Min(Val(hekisenZahyo(f, 1)), Val(hekisenZahyo(f, 3)))
+                rinkaku1(1) = Math.Max(Val(hekisenZahyo(f, 1)), Val(hekisenZahyo(f, 3)))
+                rinkaku2(0) = Math.Min(Val(hekisenZahyo(f, 2)), Val(hekisenZahyo(f, 4)))
+                rinkaku2(1) = Math.Max(Val(hekisenZahyo(f, 2)), Val(hekisenZahyo(f, 4)))
+            Else
+                rinkaku1(0) = Math.Min(rinkaku1(0), Math.Min(Val(hekisenZahyo(f, 1)), Val(hekisenZahyo(f, 3))))
+                rinkaku1(1) = Math.Max(rinkaku1(1), Math.Max(Val(hekisenZahyo(f, 1)), Val(hekisenZahyo(f, 3))))
+                rinkaku2(0) = Math.Min(rinkaku2(0), Math.Min(Val(hekisenZahyo(f, 2)), Val(hekisenZahyo(f, 4))))
+                rinkaku2(1) = Math.Max(rinkaku2(1), Math.Max(Val(hekisenZahyo(f, 2)), Val(hekisenZahyo(f, 4))))
+            End If
+        Next
+        If YukaKukakuHoko = 1 Then
+            rinkaku0(1) = rinkaku1(0) : rinkaku0(2) = rinkaku1(1)
+        ElseIf YukaKukakuHoko = 2 Then
+            rinkaku0(1) = rinkaku2(0) : rinkaku0(2) = rinkaku2(1)
+        End If
+    End Sub
+
 End Class

@@ -3129,7 +3129,7 @@ Partial Class zokuseihensyu
         Me.Button呼出.Name = "Button呼出"
         Me.Button呼出.Size = New System.Drawing.Size(75, 23)
         Me.Button呼出.TabIndex = 185
-        Me.Button呼出.Text = "呼出"
+        Me.Button呼出.Text = ma.ml.ү()
         Me.Button呼出.UseVisualStyleBackColor = True
         '
         'Button合成
@@ -3401,7 +3401,7 @@ Partial Class zokuseihensyu
         Me.Button呼出2.Name = "Button呼出2"
         Me.Button呼出2.Size = New System.Drawing.Size(75, 23)
         Me.Button呼出2.TabIndex = 207
-        Me.Button呼出2.Text = "呼出2"
+        Me.Button呼出2.Text = ma.ml.ґ()
         Me.Button呼出2.UseVisualStyleBackColor = True
         '
         'Button初期
