@@ -447,11 +447,33 @@ ERR_SUB:
         ' In numeric input (WorkStyle 35) the dialog stays open beside the board: the shape from
         ' the size, base and angle boxes is stored for the board to place. Elsewhere the choices
         ' are already applied by the handlers above, and closing runs the clean-up in b.
+        Dim k As String
         If ma.mh.WorkStyle = 35 Then
             kaf()
-        Else
-            Me.Close()
+            Exit Sub
         End If
+        ' A floor zone (WorkSentakuSyile 8) is written back to its row in the layout that B6
+        ' reads: name, area, the two shortest distances, zone 1 and zone 2 with their combined
+        ' parts (twelve fields each), and the two corrections, all joined by ml.khh.
+        If ma.mh.WorkSentakuSyile = 8 And ma.mh.WWorkLine > 0 Then
+            k = ml.khh
+            ma.mh.CadData(ma.mh.WWorkLine, 5) = Text区画名称.Text
+            ma.mh.CadData(ma.mh.WWorkLine, 10) = Val(Text区画面積.Text)
+            ma.mh.CadData(ma.mh.WWorkLine, 11) = Text最短距離２.Text & k & Text最短距離１.Text
+            ma.mh.CadData(ma.mh.WWorkLine, 12) = Textゾーン１補正距離.Text & k & Text合成ゾーン１種類.Text & k & Text合成ゾーン１床倍.Text & k & Text合成ゾーン１距離.Text & k & Text合成ゾーン１床量.Text & k & _
+                Text合成ゾーン３種類.Text & k & Text合成ゾーン３床倍.Text & k & Text合成ゾーン３距離.Text & k & Text合成ゾーン３床量.Text & k & _
+                Text合成ゾーン１３種類.Text & k & Text合成ゾーン１３床倍.Text & k & Text合成ゾーン１３距離.Text
+            ma.mh.CadData(ma.mh.WWorkLine, 13) = Textゾーン２補正距離.Text & k & Text合成ゾーン２種類.Text & k & Text合成ゾーン２床倍.Text & k & Text合成ゾーン２距離.Text & k & Text合成ゾーン２床量.Text & k & _
+                Text合成ゾーン４種類.Text & k & Text合成ゾーン４床倍.Text & k & Text合成ゾーン４距離.Text & k & Text合成ゾーン４床量.Text & k & _
+                Text合成ゾーン２４種類.Text & k & Text合成ゾーン２４床倍.Text & k & Text合成ゾーン２４距離.Text
+            ma.mh.CadData(ma.mh.WWorkLine, 14) = Textゾーン１補正床倍.Text & k & Textゾーン１補正種類.Text
+            If Checkゾーン２.Checked Then
+                ma.mh.CadData(ma.mh.WWorkLine, 15) = Textゾーン２補正床倍.Text & k & Textゾーン２補正種類.Text & k & ml.Γ
+            Else
+                ma.mh.CadData(ma.mh.WWorkLine, 15) = Textゾーン２補正床倍.Text & k & Textゾーン２補正種類.Text & k
+            End If
+        End If
+        Me.Close()
     End Sub
 
     '終了
