@@ -17,7 +17,7 @@ Partial Public Class zokuseihensyu
 		Radio基準ＲＭ.CheckedChanged, Radio基準ＣＭ.CheckedChanged, Radio基準ＬＭ.CheckedChanged, _
 		Radio基準ＲＵ.CheckedChanged, Radio基準ＣＵ.CheckedChanged, Radio基準ＬＵ.CheckedChanged
 		ma.mh.Kijunten = CInt(CallByName(eventSender, ma.ml.kff(), CallType.Get))
-		' With WorkStyle 35 the point is neither stored in SutiNyurokuData nor passed to tpt(),
+		' With WorkStyle 35 the point is neither stored in SutiNyurokuData nor passed to 基準位置表示(),
 		' but the highlight is still repainted and the spec-load state still cleared.
 		If ma.mh.WorkStyle = 35 Then GoTo Saisy
 		' SutiNyurokuData(1) keeps the X-direction reference point and (2) the Y-direction one, so

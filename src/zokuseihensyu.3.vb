@@ -37,9 +37,9 @@ Partial Public Class zokuseihensyu
 
         Label通り芯元.Text = ""
 
-        ' jzp keeps the reference-point code as it was before this load. The wall branches below
+        ' 設定軸名記憶 keeps the reference-point code as it was before this load. The wall branches below
         ' may overwrite Kijunten to fit the element's direction, but the numeric-input layouts
-        ' restore their radio choice from jzp, so this copy must be taken before any branch runs.
+        ' restore their radio choice from 設定軸名記憶, so this copy must be taken before any branch runs.
         設定軸名記憶 = Kijunten
         ListBox8.Width = 200
         ' The rotation-angle inputs are enabled only when SutiNyurokuData(20) is 1.
@@ -693,7 +693,7 @@ Partial Public Class zokuseihensyu
                     Radio基準ＣＭ.BackColor = Color.Gray
                     Button7.Enabled = False
                     ' The saved reference point is restored only when it fits the direction: 3 or
-                    ' 4 for X, 1 or 2 for Y. Any other jzp leaves the radio choice alone.
+                    ' 4 for X, 1 or 2 for Y. Any other 設定軸名記憶 leaves the radio choice alone.
                     If RadioButtonＸ方向.Checked = True Then
                         If 設定軸名記憶 = 3 Or 設定軸名記憶 = 4 Then
                             If 設定軸名記憶 = 3 Then Radio基準ＬＭ.Checked = True
@@ -1157,7 +1157,7 @@ Partial Public Class zokuseihensyu
             Button3.Enabled = False
             Button6.Enabled = False
             Button7.Enabled = False
-            ' Outside WorkStyle 35 the corners go into jza and tpt is called before the layout. In
+            ' Outside WorkStyle 35 the corners go into jza and 基準位置表示 is called before the layout. In
             ' WorkStyle 35 the form is widened to 416 and the rotation and tatami groups are
             ' added.
             If WorkStyle <> 35 Then
@@ -2021,7 +2021,7 @@ Partial Public Class zokuseihensyu
                 If CadData(WWorkLine, 10) - 1 = 24 Then Radio面材４４.Checked = True
                 If CadData(WWorkLine, 10) - 1 = 25 Then Radio面材４５.Checked = True
             End If
-            ' jze keeps the edited row.
+            ' 読込設定1 keeps the edited row.
             読込設定1 = WWorkLine
             Exit Sub
         End If

@@ -3,7 +3,7 @@ Partial Public Class zokuseihensyu
 
     ''' <summary>
     ''' Timer handler that re-syncs the dialog with the current selection on every tick.
-    ''' WorkSentakuSyile selects the element kind. jza, or jze for mode 11, holds what was last
+    ''' WorkSentakuSyile selects the element kind. jza, or 読込設定1 for mode 11, holds what was last
     ''' shown, so the heavy refresh runs only when that changes. At the end it draws the
     ''' reference-point marker unless an earlier branch exits.
     ''' </summary>
@@ -390,7 +390,7 @@ Line3:          If CadData(WWorkLine, 0) = 4 Then
                             Group階高変更.Visible = False
                         End If
 
-                        ' jzx follows the checked 壁仕様 button. With none checked it keeps its
+                        ' サンプル種選択記憶 follows the checked 壁仕様 button. With none checked it keeps its
                         ' previous value.
                         If Radio壁仕様1.Checked = True Then サンプル種選択記憶 = 1
                         If Radio壁仕様2.Checked = True Then サンプル種選択記憶 = 2
@@ -658,8 +658,8 @@ Line8:          Button終了.Focus()
                         Text最短距離１.Text = ""
                     End If
                 End If
-                ' Column 12 is either empty or 未設定文字, a single distance, or twelve fields split by
-                ' 区切り文字. The twelve fields are: correction distance, zone1
+                ' Column 12 is either empty or ml.kfb, a single distance, or twelve fields split by
+                ' ml.khh. The twelve fields are: correction distance, zone1
                 ' type/multiplier/distance/amount, zone3 type/multiplier/distance/amount, zone13
                 ' type/multiplier/distance. Each step strips the leading field. The last field has
                 ' no trailing separator. A record with fewer fields makes InStr return 0, and Left
@@ -757,7 +757,7 @@ Line8:          Button終了.Focus()
                 End If
 
                 ' Column 15 is "multiplier, type, flag" or "multiplier, type". Only a flag equal
-                ' to ゾーン有効文字 keeps zone 2 enabled when three fields are present. The two-field
+                ' to ml.Γ keeps zone 2 enabled when three fields are present. The two-field
                 ' form and a value with no separator both enable zone 2.
                 If InStr(CadData(WWorkLine, 15), ml.khh) > 0 Then
                     Textゾーン２補正床倍.Text = Microsoft.VisualBasic.Left(CadData(WWorkLine, 15), InStr(CadData(WWorkLine, 15), ml.khh) - 1)
@@ -1006,7 +1006,7 @@ Line11:         If CadData(WWorkLine, 10) - 1 = 0 Then RadioButton準壁1.Checke
                 Button終了.Focus()
             End If
         ElseIf WorkSentakuSyile = 11 Then
-            ' Mode 11 caches the record index in jze rather than jza.
+            ' Mode 11 caches the record index in 読込設定1 rather than jza.
             If 読込設定1 <> WWorkLine Then
                 If CadData(WWorkLine, 0) = 12 Then   '火打
                     Group火打梁.Enabled = True : GroupBox25.Enabled = True : Radio火打金１.Enabled = True : Radio火打金２.Enabled = True : Radio火打金３.Enabled = True

@@ -49,8 +49,8 @@ Partial Public Class zokuseihensyu
         TextBox1.Text = ""
         RadioButton特殊壁.Visible = False
         Group壁仕様.Visible = False
-        ' While 壁倍表示Chk is False, the first two calls only capture the sender's value into jyx and
-        ' the two height labels into jyy and jyz. The first call sets 表示Count to 1 and the second
+        ' While 壁倍表示Chk is False, the first two calls only capture the sender's value into 当方形記憶数 and
+        ' the two height labels into 井桁段違い記憶 and 切片梁間通し記憶. The first call sets 表示Count to 1 and the second
         ' sets 壁倍表示Chk to True.
         If ma.mh.壁倍表示Chk = False Then
             If ma.mh.表示Count = 0 Then
@@ -66,9 +66,9 @@ Partial Public Class zokuseihensyu
             End If
         Else
             ' Once 壁倍表示Chk is True, every call resets 表示Count to 0 and compares the sender's value
-            ' with the captured jyx.
+            ' with the captured 当方形記憶数.
             ma.mh.表示Count = 0
-            ' A matching value restores the two labels from jyy and jyz. Any other value blanks
+            ' A matching value restores the two labels from 井桁段違い記憶 and 切片梁間通し記憶. Any other value blanks
             ' both labels.
             If 当方形記憶数 = CallByName(sender, ma.ml.kff(), CallType.Get) Then
                 Label階高壁倍率.Text = 井桁段違い記憶
@@ -621,7 +621,7 @@ Partial Public Class zokuseihensyu
                     TextBox1.Text = Format(ma.mh.SutiNyurokuData(14), ma.ml.kfa)
                 End If
                 RadioButton特殊壁.FlatStyle = FlatStyle.Popup
-            ' Special walls A to T, also without a Checked guard. jzo gets the zero-based index:
+            ' Special walls A to T, also without a Checked guard. 基準線名称右下 gets the zero-based index:
             ' 41 gives 0 for A, 60 gives 19 for T. Brace buttons are still set from
             ' SutiNyurokuData(15) here even though Group筋かい stays hidden on this path.
             Case 41 To 60
