@@ -32,54 +32,54 @@ Partial Public Class SankozuSansyo
 
             If sender.TagNo() = 0 Then
                 '１階の場合
-                LabelＸ直下率.Text = KWNDC
-                LabelＹ直下率.Text = KWNDC
+                LabelＸ直下率.Text = ml.mjh
+                LabelＹ直下率.Text = ml.mjh
                 LabelＸ直下率判定.Text = ""
                 LabelＹ直下率判定.Text = ""
 
-                Label柱直下率.Text = KWNDC
+                Label柱直下率.Text = ml.mjh
                 Label柱直下率判定.Text = ""
             Else
 
-                LabelＸ直下率.Text = Format(TyokaKabeRituX(sender.TagNo()), KWNF0002)
-                LabelＹ直下率.Text = Format(TyokaKabeRituY(sender.TagNo()), KWNF0002)
+                LabelＸ直下率.Text = Format(TyokaKabeRituX(sender.TagNo()), ml.kfa)
+                LabelＹ直下率.Text = Format(TyokaKabeRituY(sender.TagNo()), ml.kfa)
 
                 ' The thresholds are 0.6 or more for Up, 0.5 for Middle, 0.4 for Low, and anything
                 ' lower for NG. For example, 0.55 gives Middle.
                 If TyokaKabeRituX(sender.TagNo()) >= 0.6 Then
-                    LabelＸ直下率判定.Text = KW.Strings_Up()
+                    LabelＸ直下率判定.Text = ml.Strings_Up()
                 ElseIf TyokaKabeRituX(sender.TagNo()) >= 0.5 Then
-                    LabelＸ直下率判定.Text = KW.Strings_Middle()
+                    LabelＸ直下率判定.Text = ml.Strings_Middle()
                 ElseIf TyokaKabeRituX(sender.TagNo()) >= 0.4 Then
-                    LabelＸ直下率判定.Text = KW.Strings_Low()
+                    LabelＸ直下率判定.Text = ml.Strings_Low()
                 Else
-                    LabelＸ直下率判定.Text = KW.Strings_NG()
+                    LabelＸ直下率判定.Text = ml.Strings_NG()
                 End If
 
                 If TyokaKabeRituY(sender.TagNo()) >= 0.6 Then
-                    LabelＹ直下率判定.Text = KW.Strings_Up()
+                    LabelＹ直下率判定.Text = ml.Strings_Up()
                 ElseIf TyokaKabeRituY(sender.TagNo()) >= 0.5 Then
-                    LabelＹ直下率判定.Text = KW.Strings_Middle()
+                    LabelＹ直下率判定.Text = ml.Strings_Middle()
                 ElseIf TyokaKabeRituY(sender.TagNo()) >= 0.4 Then
-                    LabelＹ直下率判定.Text = KW.Strings_Low()
+                    LabelＹ直下率判定.Text = ml.Strings_Low()
                 Else
-                    LabelＹ直下率判定.Text = KW.Strings_NG()
+                    LabelＹ直下率判定.Text = ml.Strings_NG()
                 End If
 
                 '軸組工法の時
                 If My.Forms.maincad.Radio軸組工法.Checked Then
-                    Label柱直下率.Text = Format(TyokaHasiraRitu(sender.TagNo()), KWNF0002)
+                    Label柱直下率.Text = Format(TyokaHasiraRitu(sender.TagNo()), ml.kfa)
                     If TyokaHasiraRitu(sender.TagNo()) >= 0.6 Then
-                        Label柱直下率判定.Text = KW.Strings_Up()
+                        Label柱直下率判定.Text = ml.Strings_Up()
                     ElseIf TyokaHasiraRitu(sender.TagNo()) >= 0.5 Then
-                        Label柱直下率判定.Text = KW.Strings_Middle()
+                        Label柱直下率判定.Text = ml.Strings_Middle()
                     ElseIf TyokaHasiraRitu(sender.TagNo()) >= 0.4 Then
-                        Label柱直下率判定.Text = KW.Strings_Low()
+                        Label柱直下率判定.Text = ml.Strings_Low()
                     Else
-                        Label柱直下率判定.Text = KW.Strings_NG()
+                        Label柱直下率判定.Text = ml.Strings_NG()
                     End If
                 Else
-                    Label柱直下率.Text = KWNDC
+                    Label柱直下率.Text = ml.mjh
                     Label柱直下率判定.Text = ""
                 End If
 
@@ -92,25 +92,25 @@ Partial Public Class SankozuSansyo
 
             ' For this count, 0 gives Up, 1 Middle, 2 Low, and 3 or more NG.
             If SumiKadoKasyo0(sender.TagNo() + 1) = 0 Then
-                Label隅両率判定.Text = KW.Strings_Up()
+                Label隅両率判定.Text = ml.Strings_Up()
             ElseIf SumiKadoKasyo0(sender.TagNo() + 1) = 1 Then
-                Label隅両率判定.Text = KW.Strings_Middle()
+                Label隅両率判定.Text = ml.Strings_Middle()
             ElseIf SumiKadoKasyo0(sender.TagNo() + 1) = 2 Then
-                Label隅両率判定.Text = KW.Strings_Low()
+                Label隅両率判定.Text = ml.Strings_Low()
             Else
-                Label隅両率判定.Text = KW.Strings_NG()
+                Label隅両率判定.Text = ml.Strings_NG()
             End If
 
             ' This count is graded more loosely: 0 gives Up, 1 or 2 Middle, 3 Low, and 4 or more
             ' NG.
             If SumiKadoKasyo1(sender.TagNo() + 1) = 0 Then
-                Label隅片率判定.Text = KW.Strings_Up()
+                Label隅片率判定.Text = ml.Strings_Up()
             ElseIf SumiKadoKasyo1(sender.TagNo() + 1) <= 2 Then
-                Label隅片率判定.Text = KW.Strings_Middle()
+                Label隅片率判定.Text = ml.Strings_Middle()
             ElseIf SumiKadoKasyo1(sender.TagNo() + 1) = 3 Then
-                Label隅片率判定.Text = KW.Strings_Low()
+                Label隅片率判定.Text = ml.Strings_Low()
             Else
-                Label隅片率判定.Text = KW.Strings_NG()
+                Label隅片率判定.Text = ml.Strings_NG()
             End If
 
         Else
@@ -140,16 +140,16 @@ Partial Public Class SankozuSansyo
             For i = 0 To DataGridView任意Ｘ.Rows.Count - 1
                 ' A Value of Nothing throws on ToString. The error goes to ErrIPPAN, and nothing
                 ' is written.
-                If DataGridView任意Ｘ.Rows(i).Cells(1).Value.ToString() = KW.KW_NO_StrSistem Then
+                If DataGridView任意Ｘ.Rows(i).Cells(1).Value.ToString() = ml.kfb Then
                     WorkCount = 1
                 End If
             Next
         End If
 
-        ' The rename is refused as a whole if any X row still carries KW_NO_StrSistem, and this
+        ' The rename is refused as a whole if any X row still carries ml.kfb, and this
         ' check runs before any SinData change.
         If WorkCount = 1 Then
-            MessageBox.Show(MsgJAN2032, MsgTitleInfo, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+            MessageBox.Show(ml.MsgJAN2032, ml.MsgTitleInfo, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
             Exit Sub
         End If
 
@@ -158,14 +158,14 @@ Partial Public Class SankozuSansyo
             WorkCount = 0
             For i = 0 To DataGridView任意Ｙ.Rows.Count - 1
                 KeyeName = Mid(DataGridView任意Ｙ.Rows(i).Cells(0).Value.ToString(), 2)
-                If DataGridView任意Ｙ.Rows(i).Cells(1).Value.ToString() = KW.KW_NO_StrSistem Then
+                If DataGridView任意Ｙ.Rows(i).Cells(1).Value.ToString() = ml.kfb Then
                     WorkCount = 1
                 End If
             Next
         End If
 
         If WorkCount = 1 Then
-            MessageBox.Show(MsgJAN2033, MsgTitleInfo, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+            MessageBox.Show(ml.MsgJAN2033, ml.MsgTitleInfo, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
             Exit Sub
         End If
 
@@ -207,7 +207,7 @@ Partial Public Class SankozuSansyo
         Exit Sub
 ErrIPPAN:
 
-        MessageBox.Show(MsgJAN2034, MsgTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+        MessageBox.Show(ml.MsgJAN2034, ml.MsgTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
         Exit Sub
 
     End Sub
@@ -283,11 +283,11 @@ ippan_error02:
         ' The messages only report a problem. Changes already written to SinData stay, and the
         ' form still closes.
         If ErrCount = 1 Then
-            MessageBox.Show(MsgJAN2035, MsgTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(ml.MsgJAN2035, ml.MsgTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
 
         If ErrCountY = 1 Then
-            MessageBox.Show(MsgJAN2043, MsgTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(ml.MsgJAN2043, ml.MsgTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
 
         Dim HenNO As Integer
@@ -309,7 +309,7 @@ ippan_error02:
         Exit Sub
 ErrIPPAN:
 
-        MessageBox.Show(MsgJAN2036, MsgTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+        MessageBox.Show(ml.MsgJAN2036, ml.MsgTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
         Exit Sub
 
     End Sub
@@ -350,12 +350,12 @@ ErrIPPAN:
                     ' the grid gets duplicate rows.
                     If SinData(Ni, 0) = 1 And SinData(Ni, 1) = (Val(My.Forms.maincad.ListBox2.Items(Ii).ToString()) - 500000) / 10 Then
 
-                        ' A name equal to KW_NO_StrSistem is shown as an empty cell rather than
+                        ' A name equal to ml.kfb is shown as an empty cell rather than
                         ' that value.
-                        If SinData(Ni, 18) = KW.KW_NO_StrSistem Then
-                            DataGridView任意Ｘ.Rows.Add(CadChar424 & SinData(Ni, 9), "")
+                        If SinData(Ni, 18) = ml.kfb Then
+                            DataGridView任意Ｘ.Rows.Add(ml.kjh & SinData(Ni, 9), "")
                         Else
-                            DataGridView任意Ｘ.Rows.Add(CadChar424 & SinData(Ni, 9), SinData(Ni, 18))
+                            DataGridView任意Ｘ.Rows.Add(ml.kjh & SinData(Ni, 9), SinData(Ni, 18))
                         End If
                     End If
                 Next Ni
@@ -375,10 +375,10 @@ ErrIPPAN:
         For Ii = 0 To My.Forms.maincad.ListBox2.Items.Count - 1
             For Ni = 1 To SinCount
                 If SinData(Ni, 0) = 2 And SinData(Ni, 2) = (Val(My.Forms.maincad.ListBox2.Items(Ii).ToString()) - 500000) / 10 Then
-                    If SinData(Ni, 18) = KW.KW_NO_StrSistem Then
-                        DataGridView任意Ｙ.Rows.Add(CadChar428 & SinData(Ni, 9), "")
+                    If SinData(Ni, 18) = ml.kfb Then
+                        DataGridView任意Ｙ.Rows.Add(ml.kji & SinData(Ni, 9), "")
                     Else
-                        DataGridView任意Ｙ.Rows.Add(CadChar428 & SinData(Ni, 9), SinData(Ni, 18))
+                        DataGridView任意Ｙ.Rows.Add(ml.kji & SinData(Ni, 9), SinData(Ni, 18))
                     End If
                 End If
             Next Ni

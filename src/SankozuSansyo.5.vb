@@ -25,18 +25,18 @@ Partial Public Class SankozuSansyo
                 ' -1 means no row is selected. The selection is later used as an offset into the
                 ' table, so it must be 0 or more.
                 If ListBoxSelectNo = -1 Then
-                    MessageBox.Show(msg_262, msg_84, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                    MessageBox.Show(ml.msg_262, ml.msg_84, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                     Exit Sub
                 End If
                 ' Val returns 0 for blank or non-numeric text, so such input stops here with the
                 ' dialog open. Values below 1, negatives included, are raised to 1 with a notice.
                 ' 早見地域係数 then takes the corrected value.
                 If Val(Text地域係数.Text) = 0 Then
-                    MessageBox.Show(msg_275, msg_84, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                    MessageBox.Show(ml.msg_275, ml.msg_84, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                     Exit Sub
                 Else
                     If (Val(Text地域係数.Text) < 1) Then
-                        MessageBox.Show(msg_325, Msg_13, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                        MessageBox.Show(ml.msg_325, ml.Msg_13, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                         Text地域係数.Text = "1"
                     End If
                     早見地域係数 = Val(Text地域係数.Text)
@@ -46,17 +46,17 @@ Partial Public Class SankozuSansyo
                 ' table.
                 If Kaidate = 0 Then
                     If (Val(maincad.Text階高平家.Text) > 3200) Then
-                        MessageBox.Show(msg_276, msg_84, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                        MessageBox.Show(ml.msg_276, ml.msg_84, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                         Exit Sub
                     End If
                 End If
                 If Kaidate = 1 Then
                     If (Val(maincad.Text階高１階.Text) > 3200) Then
-                        MessageBox.Show(msg_276, msg_84, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                        MessageBox.Show(ml.msg_276, ml.msg_84, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                         Exit Sub
                     End If
                     If (Val(maincad.Text階高２階.Text) > 3200) Then
-                        MessageBox.Show(msg_276, msg_84, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                        MessageBox.Show(ml.msg_276, ml.msg_84, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                         Exit Sub
                     End If
                 End If
@@ -97,7 +97,7 @@ Partial Public Class SankozuSansyo
 a111:
                         ' Yes accepts the mismatch and goes on to load the table. No returns with
                         ' the dialog still open.
-                        If MessageBox.Show(msg_264, msg_59, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
+                        If MessageBox.Show(ml.msg_264, ml.msg_59, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
                             '処理なし
                         Else
                             Exit Sub
@@ -144,7 +144,7 @@ a111:
                         ' ratio check.
                         GoTo a222
 a112:
-                        If MessageBox.Show(msg_264, msg_59, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
+                        If MessageBox.Show(ml.msg_264, ml.msg_59, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
                             '処理なし
                         Else
                             Exit Sub
@@ -156,7 +156,7 @@ a222:
                         ' Takes the number in front of Msg_40 in the label. A non-empty label must
                         ' contain Msg_40. If InStr returned 0, Strings.Left would get a length of
                         ' -1 and throw.
-                        FilePath = Trim(Strings.Left(Label床面積比.Text, InStr(Label床面積比.Text, Msg_40) - 1))
+                        FilePath = Trim(Strings.Left(Label床面積比.Text, InStr(Label床面積比.Text, ml.Msg_40) - 1))
                         Ritu1 = Val(FilePath)
                         ' Each radio accepts one band of the ratio: 02 below 20, 04 from 20 to
                         ' below 40, 06 from 40 to below 60, 08 from 60 to below 80, 09 from 80 to
@@ -195,7 +195,7 @@ a222:
                         End If
                         GoTo a213
 a212:
-                        If MessageBox.Show(msg_290, msg_59, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
+                        If MessageBox.Show(ml.msg_290, ml.msg_59, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
                             '処理なし
                         Else
                             Exit Sub
@@ -214,7 +214,7 @@ a213:
                 maincad.Label早見２階二次半径.Text = ""
                 maincad.Label早見１階柱小径比率.Text = ""
                 maincad.Label早見２階柱小径比率.Text = ""
-                FilePath = KihonFolder & Msg_291
+                FilePath = KihonFolder & ml.Msg_291
                 ' Dir$ returns an empty string when the file is not found. In that case a notice
                 ' is shown and the dialog still closes.
                 If Dir$(FilePath) <> "" Then
@@ -287,18 +287,18 @@ a213:
                     ' the row that is read.
                     If HayamiTaiyo = True And HayamiKaidaka = 1 And HayamiMensekiHi = 0 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_332
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_332
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_333
-                            maincad.Label早見表要素3.Text = Msg_334
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_333
+                            maincad.Label早見表要素3.Text = ml.Msg_334
                         End If
                         HayamiNo = 1
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_292 Then
+                            If ListBox(p) = ml.Msg_292 Then
                                 ' The row sits at the marker's index + ListBoxSelectNo + 2. Each
                                 ' section is therefore its marker, one entry that is skipped, then
                                 ' the rows in list order. Example: a marker found at 100 with
@@ -310,288 +310,288 @@ a213:
                         Next p
                     ElseIf HayamiTaiyo = True And HayamiKaidaka = 1 And HayamiMensekiHi = 1 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_332
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_332
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_333
-                            maincad.Label早見表要素3.Text = Msg_335
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_333
+                            maincad.Label早見表要素3.Text = ml.Msg_335
                         End If
                         HayamiNo = 2
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_293 Then
+                            If ListBox(p) = ml.Msg_293 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
                         Next p
                     ElseIf HayamiTaiyo = True And HayamiKaidaka = 1 And HayamiMensekiHi = 2 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_332
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_332
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_333
-                            maincad.Label早見表要素3.Text = Msg_336
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_333
+                            maincad.Label早見表要素3.Text = ml.Msg_336
                         End If
                         HayamiNo = 3
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_294 Then
+                            If ListBox(p) = ml.Msg_294 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
                         Next p
                     ElseIf HayamiTaiyo = True And HayamiKaidaka = 1 And HayamiMensekiHi = 3 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_332
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_332
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_333
-                            maincad.Label早見表要素3.Text = Msg_337
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_333
+                            maincad.Label早見表要素3.Text = ml.Msg_337
                         End If
                         HayamiNo = 4
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_295 Then
+                            If ListBox(p) = ml.Msg_295 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
                         Next p
                     ElseIf HayamiTaiyo = True And HayamiKaidaka = 1 And HayamiMensekiHi = 4 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_332
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_332
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_333
-                            maincad.Label早見表要素3.Text = Msg_338
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_333
+                            maincad.Label早見表要素3.Text = ml.Msg_338
                         End If
                         HayamiNo = 5
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_296 Then
+                            If ListBox(p) = ml.Msg_296 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
                         Next p
                     ElseIf HayamiTaiyo = True And HayamiKaidaka = 1 And HayamiMensekiHi = 5 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_332
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_332
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_333
-                            maincad.Label早見表要素3.Text = Msg_339
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_333
+                            maincad.Label早見表要素3.Text = ml.Msg_339
                         End If
                         HayamiNo = 6
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_297 Then
+                            If ListBox(p) = ml.Msg_297 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
                         Next p
                     ElseIf HayamiTaiyo = True And HayamiKaidaka = 1 And HayamiMensekiHi = 6 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_332
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_332
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_333
-                            maincad.Label早見表要素3.Text = Msg_340
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_333
+                            maincad.Label早見表要素3.Text = ml.Msg_340
                         End If
                         HayamiNo = 7
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_298 Then
+                            If ListBox(p) = ml.Msg_298 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
                         Next p
                     ElseIf HayamiTaiyo = True And HayamiKaidaka = 2 And HayamiMensekiHi = 0 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_341
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_341
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_342
-                            maincad.Label早見表要素3.Text = Msg_334
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_342
+                            maincad.Label早見表要素3.Text = ml.Msg_334
                         End If
                         HayamiNo = 8
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_299 Then
+                            If ListBox(p) = ml.Msg_299 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
                         Next p
                     ElseIf HayamiTaiyo = True And HayamiKaidaka = 2 And HayamiMensekiHi = 1 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_341
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_341
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_342
-                            maincad.Label早見表要素3.Text = Msg_335
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_342
+                            maincad.Label早見表要素3.Text = ml.Msg_335
                         End If
                         HayamiNo = 9
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_300 Then
+                            If ListBox(p) = ml.Msg_300 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
                         Next p
                     ElseIf HayamiTaiyo = True And HayamiKaidaka = 2 And HayamiMensekiHi = 2 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_341
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_341
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_342
-                            maincad.Label早見表要素3.Text = Msg_336
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_342
+                            maincad.Label早見表要素3.Text = ml.Msg_336
                         End If
                         HayamiNo = 10
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_301 Then
+                            If ListBox(p) = ml.Msg_301 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
                         Next p
                     ElseIf HayamiTaiyo = True And HayamiKaidaka = 2 And HayamiMensekiHi = 3 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_341
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_341
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_342
-                            maincad.Label早見表要素3.Text = Msg_337
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_342
+                            maincad.Label早見表要素3.Text = ml.Msg_337
                         End If
                         HayamiNo = 11
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_302 Then
+                            If ListBox(p) = ml.Msg_302 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
                         Next p
                     ElseIf HayamiTaiyo = True And HayamiKaidaka = 2 And HayamiMensekiHi = 4 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_341
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_341
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_342
-                            maincad.Label早見表要素3.Text = Msg_338
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_342
+                            maincad.Label早見表要素3.Text = ml.Msg_338
                         End If
                         HayamiNo = 12
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_303 Then
+                            If ListBox(p) = ml.Msg_303 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
                         Next p
                     ElseIf HayamiTaiyo = True And HayamiKaidaka = 2 And HayamiMensekiHi = 5 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_341
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_341
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_342
-                            maincad.Label早見表要素3.Text = Msg_339
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_342
+                            maincad.Label早見表要素3.Text = ml.Msg_339
                         End If
                         HayamiNo = 13
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_304 Then
+                            If ListBox(p) = ml.Msg_304 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
                         Next p
                     ElseIf HayamiTaiyo = True And HayamiKaidaka = 2 And HayamiMensekiHi = 6 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_341
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_341
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_342
-                            maincad.Label早見表要素3.Text = Msg_340
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_342
+                            maincad.Label早見表要素3.Text = ml.Msg_340
                         End If
                         HayamiNo = 14
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_305 Then
+                            If ListBox(p) = ml.Msg_305 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
                         Next p
                     ElseIf HayamiTaiyo = True And HayamiKaidaka = 3 And HayamiMensekiHi = 0 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_306
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_306
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_307
-                            maincad.Label早見表要素3.Text = Msg_334
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_307
+                            maincad.Label早見表要素3.Text = ml.Msg_334
                         End If
                         HayamiNo = 15
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_308 Then
+                            If ListBox(p) = ml.Msg_308 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
                         Next p
                     ElseIf HayamiTaiyo = True And HayamiKaidaka = 3 And HayamiMensekiHi = 1 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_306
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_306
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_307
-                            maincad.Label早見表要素3.Text = Msg_335
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_307
+                            maincad.Label早見表要素3.Text = ml.Msg_335
                         End If
                         HayamiNo = 16
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_309 Then
+                            If ListBox(p) = ml.Msg_309 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
                         Next p
                     ElseIf HayamiTaiyo = True And HayamiKaidaka = 3 And HayamiMensekiHi = 2 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_306
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_306
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_307
-                            maincad.Label早見表要素3.Text = Msg_336
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_307
+                            maincad.Label早見表要素3.Text = ml.Msg_336
                         End If
                         HayamiNo = 17
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_310 Then
+                            If ListBox(p) = ml.Msg_310 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
@@ -599,72 +599,72 @@ a213:
                     ElseIf HayamiTaiyo = True And HayamiKaidaka = 3 And HayamiMensekiHi = 3 Then
 
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_306
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_306
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_307
-                            maincad.Label早見表要素3.Text = Msg_337
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_307
+                            maincad.Label早見表要素3.Text = ml.Msg_337
                         End If
                         HayamiNo = 18
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_311 Then
+                            If ListBox(p) = ml.Msg_311 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
                         Next p
                     ElseIf HayamiTaiyo = True And HayamiKaidaka = 3 And HayamiMensekiHi = 4 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_306
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_306
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_307
-                            maincad.Label早見表要素3.Text = Msg_338
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_307
+                            maincad.Label早見表要素3.Text = ml.Msg_338
                         End If
                         HayamiNo = 19
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_312 Then
+                            If ListBox(p) = ml.Msg_312 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
                         Next p
                     ElseIf HayamiTaiyo = True And HayamiKaidaka = 3 And HayamiMensekiHi = 5 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_306
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_306
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_307
-                            maincad.Label早見表要素3.Text = Msg_339
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_307
+                            maincad.Label早見表要素3.Text = ml.Msg_339
                         End If
                         HayamiNo = 20
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_313 Then
+                            If ListBox(p) = ml.Msg_313 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
                         Next p
                     ElseIf HayamiTaiyo = True And HayamiKaidaka = 3 And HayamiMensekiHi = 6 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_306
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_306
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_329
-                            maincad.Label早見表要素2.Text = Msg_307
-                            maincad.Label早見表要素3.Text = Msg_340
+                            maincad.Label早見表要素.Text = ml.Msg_329
+                            maincad.Label早見表要素2.Text = ml.Msg_307
+                            maincad.Label早見表要素3.Text = ml.Msg_340
                         End If
                         HayamiNo = 21
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_314 Then
+                            If ListBox(p) = ml.Msg_314 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
@@ -673,13 +673,13 @@ a213:
 
                     ElseIf HayamiTaiyo = False And HayamiKaidaka = 1 And HayamiMensekiHi = 0 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_332
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_332
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_333
-                            maincad.Label早見表要素3.Text = Msg_334
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_333
+                            maincad.Label早見表要素3.Text = ml.Msg_334
                         End If
                         ' From here on, the 21 HayamiTaiyo = False cases use Msg_330 as the first
                         ' heading. Their markers run from Msg_315 to Msg_328 and then from Msg_344
@@ -687,367 +687,367 @@ a213:
                         HayamiNo = 22
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_315 Then
+                            If ListBox(p) = ml.Msg_315 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
                         Next p
                     ElseIf HayamiTaiyo = False And HayamiKaidaka = 1 And HayamiMensekiHi = 1 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_332
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_332
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_333
-                            maincad.Label早見表要素3.Text = Msg_335
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_333
+                            maincad.Label早見表要素3.Text = ml.Msg_335
                         End If
                         HayamiNo = 23
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_316 Then
+                            If ListBox(p) = ml.Msg_316 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
                         Next p
                     ElseIf HayamiTaiyo = False And HayamiKaidaka = 1 And HayamiMensekiHi = 2 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_332
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_332
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_333
-                            maincad.Label早見表要素3.Text = Msg_336
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_333
+                            maincad.Label早見表要素3.Text = ml.Msg_336
                         End If
                         HayamiNo = 24
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_317 Then
+                            If ListBox(p) = ml.Msg_317 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
                         Next p
                     ElseIf HayamiTaiyo = False And HayamiKaidaka = 1 And HayamiMensekiHi = 3 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_332
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_332
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_333
-                            maincad.Label早見表要素3.Text = Msg_337
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_333
+                            maincad.Label早見表要素3.Text = ml.Msg_337
                         End If
                         HayamiNo = 25
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_318 Then
+                            If ListBox(p) = ml.Msg_318 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
                         Next p
                     ElseIf HayamiTaiyo = False And HayamiKaidaka = 1 And HayamiMensekiHi = 4 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_332
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_332
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_333
-                            maincad.Label早見表要素3.Text = Msg_338
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_333
+                            maincad.Label早見表要素3.Text = ml.Msg_338
                         End If
                         HayamiNo = 26
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_319 Then
+                            If ListBox(p) = ml.Msg_319 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
                         Next p
                     ElseIf HayamiTaiyo = False And HayamiKaidaka = 1 And HayamiMensekiHi = 5 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_332
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_332
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_333
-                            maincad.Label早見表要素3.Text = Msg_339
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_333
+                            maincad.Label早見表要素3.Text = ml.Msg_339
                         End If
                         HayamiNo = 27
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_320 Then
+                            If ListBox(p) = ml.Msg_320 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
                         Next p
                     ElseIf HayamiTaiyo = False And HayamiKaidaka = 1 And HayamiMensekiHi = 6 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_332
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_332
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_333
-                            maincad.Label早見表要素3.Text = Msg_340
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_333
+                            maincad.Label早見表要素3.Text = ml.Msg_340
                         End If
                         HayamiNo = 28
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_321 Then
+                            If ListBox(p) = ml.Msg_321 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
                         Next p
                     ElseIf HayamiTaiyo = False And HayamiKaidaka = 2 And HayamiMensekiHi = 0 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_341
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_341
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_342
-                            maincad.Label早見表要素3.Text = Msg_334
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_342
+                            maincad.Label早見表要素3.Text = ml.Msg_334
                         End If
                         HayamiNo = 29
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_322 Then
+                            If ListBox(p) = ml.Msg_322 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
                         Next p
                     ElseIf HayamiTaiyo = False And HayamiKaidaka = 2 And HayamiMensekiHi = 1 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_341
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_341
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_342
-                            maincad.Label早見表要素3.Text = Msg_335
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_342
+                            maincad.Label早見表要素3.Text = ml.Msg_335
                         End If
                         HayamiNo = 30
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_323 Then
+                            If ListBox(p) = ml.Msg_323 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
                         Next p
                     ElseIf HayamiTaiyo = False And HayamiKaidaka = 2 And HayamiMensekiHi = 2 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_341
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_341
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_342
-                            maincad.Label早見表要素3.Text = Msg_336
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_342
+                            maincad.Label早見表要素3.Text = ml.Msg_336
                         End If
                         HayamiNo = 31
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_324 Then
+                            If ListBox(p) = ml.Msg_324 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
                         Next p
                     ElseIf HayamiTaiyo = False And HayamiKaidaka = 2 And HayamiMensekiHi = 3 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_341
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_341
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_342
-                            maincad.Label早見表要素3.Text = Msg_337
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_342
+                            maincad.Label早見表要素3.Text = ml.Msg_337
                         End If
                         HayamiNo = 32
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_325 Then
+                            If ListBox(p) = ml.Msg_325 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
                         Next p
                     ElseIf HayamiTaiyo = False And HayamiKaidaka = 2 And HayamiMensekiHi = 4 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_341
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_341
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_342
-                            maincad.Label早見表要素3.Text = Msg_338
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_342
+                            maincad.Label早見表要素3.Text = ml.Msg_338
                         End If
                         HayamiNo = 33
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_326 Then
+                            If ListBox(p) = ml.Msg_326 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
                         Next p
                     ElseIf HayamiTaiyo = False And HayamiKaidaka = 2 And HayamiMensekiHi = 5 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_341
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_341
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_342
-                            maincad.Label早見表要素3.Text = Msg_339
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_342
+                            maincad.Label早見表要素3.Text = ml.Msg_339
                         End If
                         HayamiNo = 34
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_327 Then
+                            If ListBox(p) = ml.Msg_327 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
                         Next p
                     ElseIf HayamiTaiyo = False And HayamiKaidaka = 2 And HayamiMensekiHi = 6 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_341
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_341
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_342
-                            maincad.Label早見表要素3.Text = Msg_340
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_342
+                            maincad.Label早見表要素3.Text = ml.Msg_340
                         End If
                         HayamiNo = 35
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_328 Then
+                            If ListBox(p) = ml.Msg_328 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
                         Next p
                     ElseIf HayamiTaiyo = False And HayamiKaidaka = 3 And HayamiMensekiHi = 0 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_306
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_306
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_307
-                            maincad.Label早見表要素3.Text = Msg_334
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_307
+                            maincad.Label早見表要素3.Text = ml.Msg_334
                         End If
                         HayamiNo = 36
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_344 Then
+                            If ListBox(p) = ml.Msg_344 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
                         Next p
                     ElseIf HayamiTaiyo = False And HayamiKaidaka = 3 And HayamiMensekiHi = 1 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_306
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_306
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_307
-                            maincad.Label早見表要素3.Text = Msg_335
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_307
+                            maincad.Label早見表要素3.Text = ml.Msg_335
                         End If
                         HayamiNo = 37
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_345 Then
+                            If ListBox(p) = ml.Msg_345 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
                         Next p
                     ElseIf HayamiTaiyo = False And HayamiKaidaka = 3 And HayamiMensekiHi = 2 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_306
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_306
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_307
-                            maincad.Label早見表要素3.Text = Msg_336
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_307
+                            maincad.Label早見表要素3.Text = ml.Msg_336
                         End If
                         HayamiNo = 38
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_346 Then
+                            If ListBox(p) = ml.Msg_346 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
                         Next p
                     ElseIf HayamiTaiyo = False And HayamiKaidaka = 3 And HayamiMensekiHi = 3 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_306
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_306
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_307
-                            maincad.Label早見表要素3.Text = Msg_337
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_307
+                            maincad.Label早見表要素3.Text = ml.Msg_337
                         End If
                         HayamiNo = 39
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_347 Then
+                            If ListBox(p) = ml.Msg_347 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
                         Next p
                     ElseIf HayamiTaiyo = False And HayamiKaidaka = 3 And HayamiMensekiHi = 4 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_306
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_306
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_307
-                            maincad.Label早見表要素3.Text = Msg_338
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_307
+                            maincad.Label早見表要素3.Text = ml.Msg_338
                         End If
                         HayamiNo = 40
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_348 Then
+                            If ListBox(p) = ml.Msg_348 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
                         Next p
                     ElseIf HayamiTaiyo = False And HayamiKaidaka = 3 And HayamiMensekiHi = 5 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_306
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_306
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_307
-                            maincad.Label早見表要素3.Text = Msg_339
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_307
+                            maincad.Label早見表要素3.Text = ml.Msg_339
                         End If
                         HayamiNo = 41
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_349 Then
+                            If ListBox(p) = ml.Msg_349 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
                         Next p
                     ElseIf HayamiTaiyo = False And HayamiKaidaka = 3 And HayamiMensekiHi = 6 Then
                         If Kaidate = 0 Then
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_306
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_306
                             maincad.Label早見表要素3.Text = ""
                         Else
-                            maincad.Label早見表要素.Text = Msg_330
-                            maincad.Label早見表要素2.Text = Msg_307
-                            maincad.Label早見表要素3.Text = Msg_340
+                            maincad.Label早見表要素.Text = ml.Msg_330
+                            maincad.Label早見表要素2.Text = ml.Msg_307
+                            maincad.Label早見表要素3.Text = ml.Msg_340
                         End If
                         HayamiNo = 42
                         p = 0
                         For p = 0 To 950
-                            If ListBox(p) = Msg_350 Then
+                            If ListBox(p) = ml.Msg_350 Then
                                 Moji = ListBox(p + ListBoxSelectNo + 2)
                                 GoTo AAA01
                             End If
@@ -1057,7 +1057,7 @@ a213:
                     ' Reached when no branch matches the three settings or the chosen marker is
                     ' not in the file. The dialog stays open, but the labels made visible above
                     ' and HozonCHK / HayamiHyoChk have already changed.
-                    MessageBox.Show(Msg_331, Msg_13, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                    MessageBox.Show(ml.Msg_331, ml.Msg_13, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                     Exit Sub
 AAA01:
                     p = 0
@@ -1070,9 +1070,9 @@ AAA01:
                     ' three fields fills slots 0 and 1, and slot 10 takes the third. With more
                     ' than eleven fields, the rest, separators included, lands in slot 10.
                     Do
-                        If InStr(Moji, Msg_258) > 1 Then
-                            HayamiZeh(p) = Strings.Left(Moji, InStr(Moji, Msg_258) - 1)
-                            Moji = Mid(Moji, InStr(Moji, Msg_258) + 1)
+                        If InStr(Moji, ml.Msg_258) > 1 Then
+                            HayamiZeh(p) = Strings.Left(Moji, InStr(Moji, ml.Msg_258) - 1)
+                            Moji = Mid(Moji, InStr(Moji, ml.Msg_258) + 1)
                         Else
                             Exit Do
                         End If
@@ -1088,10 +1088,10 @@ AAA01:
                     JisinBairitu(0, 3) = Val(HayamiZeh(3))
                     JisinBairitu(0, 4) = Val(HayamiZeh(4))
 
-                    maincad.Label早見表要素5.Text = Msg_268 & HayamiZeh(0)
-                    maincad.Label早見表要素6.Text = Msg_269 & HayamiZeh(1)
-                    maincad.Label早見表要素4.Text = Msg_270 & HayamiNo
-                    maincad.Label早見表要素10.Text = Msg_271 & Format(Val(Text地域係数.Text), Msg_109)
+                    maincad.Label早見表要素5.Text = ml.Msg_268 & HayamiZeh(0)
+                    maincad.Label早見表要素6.Text = ml.Msg_269 & HayamiZeh(1)
+                    maincad.Label早見表要素4.Text = ml.Msg_270 & HayamiNo
+                    maincad.Label早見表要素10.Text = ml.Msg_271 & Format(Val(Text地域係数.Text), ml.Msg_109)
                     ' A factor above 1 is shown in red and exactly 1 in black.
                     If Val(Text地域係数.Text) > 1 Then
                         maincad.Label早見表要素10.ForeColor = Color.Red
@@ -1111,32 +1111,32 @@ AAA01:
                         ' A two-character value gets Msg_53 in front. Values of any other length
                         ' are shown unchanged.
                         If Len(FilePath) = 2 Then
-                            FilePath = Msg_53 & FilePath
+                            FilePath = ml.Msg_53 & FilePath
                         End If
-                        maincad.Label早見表要素7.Text = Msg_266 & HayamiZeh(5) & Msg_267 & FilePath & Msg_278
+                        maincad.Label早見表要素7.Text = ml.Msg_266 & HayamiZeh(5) & ml.Msg_267 & FilePath & ml.Msg_278
                         maincad.Label早見表要素8.Text = ""
                         ' WKaidate * 3 picks column 0 or 3 of JisinBairitu, and + 1 picks the
                         ' column next to it.
-                        maincad.Label早見表要素11.Text = Msg_262 & JisinBairitu(0, WKaidate * 3)
+                        maincad.Label早見表要素11.Text = ml.Msg_262 & JisinBairitu(0, WKaidate * 3)
                         maincad.Label早見表要素12.Text = ""
                     ElseIf Kaidate = 1 Then
                         FilePath = HayamiZeh(8)
                         If Len(FilePath) = 2 Then
-                            FilePath = Msg_53 & FilePath
+                            FilePath = ml.Msg_53 & FilePath
                         End If
                         ' Moji is reused here as scratch text for field 10.
                         Moji = HayamiZeh(10)
                         If Len(Moji) = 2 Then
-                            Moji = Msg_53 & Moji
+                            Moji = ml.Msg_53 & Moji
                         End If
-                        maincad.Label早見表要素7.Text = Msg_266 & HayamiZeh(7) & Msg_267 & FilePath & Msg_278
-                        maincad.Label早見表要素8.Text = Msg_279 & HayamiZeh(9) & Msg_267 & Moji & Msg_278
-                        maincad.Label早見表要素11.Text = Msg_262 & JisinBairitu(0, WKaidate * 3) & Msg_282 & JisinBairitu(0, WKaidate * 3 + 1)
-                        maincad.Label早見表要素12.Text = Msg_316 & JisinBairitu(0, 0)
+                        maincad.Label早見表要素7.Text = ml.Msg_266 & HayamiZeh(7) & ml.Msg_267 & FilePath & ml.Msg_278
+                        maincad.Label早見表要素8.Text = ml.Msg_279 & HayamiZeh(9) & ml.Msg_267 & Moji & ml.Msg_278
+                        maincad.Label早見表要素11.Text = ml.Msg_262 & JisinBairitu(0, WKaidate * 3) & ml.Msg_282 & JisinBairitu(0, WKaidate * 3 + 1)
+                        maincad.Label早見表要素12.Text = ml.Msg_316 & JisinBairitu(0, 0)
                     End If
                     ' The roof weight is decided from the text of field 0. Msg_283 anywhere in it
                     ' selects the heavy roof; anything else selects the light roof.
-                    If InStr(maincad.Label早見表要素5.Text, Msg_283) > 0 Then
+                    If InStr(maincad.Label早見表要素5.Text, ml.Msg_283) > 0 Then
                         maincad.Radio重い屋根建物.Checked = True
                     Else
                         maincad.Radio軽い屋根建物.Checked = True
@@ -1171,9 +1171,9 @@ AAA01:
                     End If
                     ' Label早見表要素 holds Msg_329 in every HayamiTaiyo = True branch. The total and
                     ' roof-weight fields are cleared either way.
-                    If InStr(maincad.Label早見表要素.Text, Msg_329) > 0 Then
-                        maincad.Text簡Ｒ太陽荷重.Text = Msg_450
-                        maincad.Text簡１太陽荷重.Text = Msg_450
+                    If InStr(maincad.Label早見表要素.Text, ml.Msg_329) > 0 Then
+                        maincad.Text簡Ｒ太陽荷重.Text = ml.Msg_450
+                        maincad.Text簡１太陽荷重.Text = ml.Msg_450
                     Else
                         maincad.Text簡Ｒ太陽荷重.Text = ""
                         maincad.Text簡１太陽荷重.Text = ""
@@ -1185,41 +1185,41 @@ AAA01:
                     ' The tests run in order, so the first of Msg_283, Msg_284 and Msg_285 found
                     ' in the roof heading wins. If none is found, the roof radios keep their
                     ' state.
-                    If InStr(maincad.Label早見表要素2.Text, Msg_283) > 0 Then
+                    If InStr(maincad.Label早見表要素2.Text, ml.Msg_283) > 0 Then
                         maincad.Radio簡Ｒ階屋根1.Checked = True
                         maincad.Radio簡１階屋根1.Checked = True
 
-                    ElseIf InStr(maincad.Label早見表要素2.Text, Msg_284) > 0 Then
+                    ElseIf InStr(maincad.Label早見表要素2.Text, ml.Msg_284) > 0 Then
                         maincad.Radio簡Ｒ階屋根2.Checked = True
                         maincad.Radio簡１階屋根2.Checked = True
-                    ElseIf InStr(maincad.Label早見表要素2.Text, Msg_285) > 0 Then
+                    ElseIf InStr(maincad.Label早見表要素2.Text, ml.Msg_285) > 0 Then
                         maincad.Radio簡Ｒ階屋根3.Checked = True
                         maincad.Radio簡１階屋根3.Checked = True
                     End If
 
                     ' For a one-storey house Label早見表要素3 is empty, so no wall radio changes.
                     ' Otherwise the first match among Msg_286 to Msg_289 and then Msg_59 decides.
-                    If InStr(maincad.Label早見表要素3.Text, Msg_286) > 0 Then
+                    If InStr(maincad.Label早見表要素3.Text, ml.Msg_286) > 0 Then
                         maincad.Radio簡２階外壁1.Checked = True
                         maincad.Radio簡１階外壁1.Checked = True
-                    ElseIf InStr(maincad.Label早見表要素3.Text, Msg_287) > 0 Then
+                    ElseIf InStr(maincad.Label早見表要素3.Text, ml.Msg_287) > 0 Then
                         maincad.Radio簡２階外壁2.Checked = True
                         maincad.Radio簡１階外壁2.Checked = True
-                    ElseIf InStr(maincad.Label早見表要素3.Text, Msg_288) > 0 Then
+                    ElseIf InStr(maincad.Label早見表要素3.Text, ml.Msg_288) > 0 Then
                         maincad.Radio簡２階外壁3.Checked = True
                         maincad.Radio簡１階外壁3.Checked = True
 
-                    ElseIf InStr(maincad.Label早見表要素3.Text, Msg_289) > 0 Then
+                    ElseIf InStr(maincad.Label早見表要素3.Text, ml.Msg_289) > 0 Then
                         maincad.Radio簡２階外壁4.Checked = True
                         maincad.Radio簡１階外壁4.Checked = True
-                    ElseIf InStr(maincad.Label早見表要素3.Text, Msg_59) > 0 Then
+                    ElseIf InStr(maincad.Label早見表要素3.Text, ml.Msg_59) > 0 Then
                         maincad.Radio簡２階外壁5.Checked = True
                         maincad.Radio簡１階外壁5.Checked = True
                     End If
 
 
                 Else        'テーブルファイルが存在しない
-                    MessageBox.Show(msg_326, Msg_13, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                    MessageBox.Show(ml.msg_326, ml.Msg_13, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                 End If
             Case 2
         End Select

@@ -38,7 +38,7 @@ Partial Public Class SankozuSansyo
         If Combo柱負担屋根仕様.Text <> "" Then
             maincad.Combo柱負担屋根仕様.Text = Combo柱負担屋根仕様.Text
         Else
-            MessageBox.Show(ErM470, ErT910, _
+            MessageBox.Show(ml.ErM470, ml.ErT910, _
               MessageBoxButtons.OK, MessageBoxIcon.Warning, _
               MessageBoxDefaultButton.Button1)
             Exit Sub
@@ -46,7 +46,7 @@ Partial Public Class SankozuSansyo
         If Combo柱負担外壁仕様.Text <> "" Then
             maincad.Combo柱負担外壁仕様.Text = Combo柱負担外壁仕様.Text
         Else
-            MessageBox.Show(ErM471, ErT910, _
+            MessageBox.Show(ml.ErM471, ml.ErT910, _
               MessageBoxButtons.OK, MessageBoxIcon.Warning, _
               MessageBoxDefaultButton.Button1)
             Exit Sub
@@ -54,7 +54,7 @@ Partial Public Class SankozuSansyo
         If Combo柱負担太陽光.Text <> "" Then
             maincad.Combo柱負担太陽光.Text = Combo柱負担太陽光.Text
         Else
-            MessageBox.Show(ErM472, ErT910, _
+            MessageBox.Show(ml.ErM472, ml.ErT910, _
               MessageBoxButtons.OK, MessageBoxIcon.Warning, _
               MessageBoxDefaultButton.Button1)
             Exit Sub
@@ -81,7 +81,7 @@ Partial Public Class SankozuSansyo
         '////////////////////////////////////////////////////////////
         '１階の偏心率確認
         If Val(Text柱負担１階壁量.Text) <= 0 Then
-            MessageBox.Show(ErM473, ErT910, _
+            MessageBox.Show(ml.ErM473, ml.ErT910, _
                MessageBoxButtons.OK, MessageBoxIcon.Warning, _
                MessageBoxDefaultButton.Button1)
             Exit Sub
@@ -89,7 +89,7 @@ Partial Public Class SankozuSansyo
         '２階の偏心率確認
         If Kaidate = 1 Then
             If Val(Text柱負担２階壁量.Text) <= 0 Then
-                MessageBox.Show(ErM474, ErT910, _
+                MessageBox.Show(ml.ErM474, ml.ErT910, _
                   MessageBoxButtons.OK, MessageBoxIcon.Warning, _
                   MessageBoxDefaultButton.Button1)
                 Exit Sub
@@ -100,7 +100,7 @@ Partial Public Class SankozuSansyo
             If Text柱負担１階壁量2.Enabled = True Then
                 If Val(Text柱負担１階壁量2.Text) <= 0 Then
                     Text柱負担１階壁量12.Text = ""
-                    MessageBox.Show(ErM475, ErT910, _
+                    MessageBox.Show(ml.ErM475, ml.ErT910, _
                       MessageBoxButtons.OK, MessageBoxIcon.Warning, _
                       MessageBoxDefaultButton.Button1)
                     Exit Sub
@@ -112,10 +112,10 @@ Partial Public Class SankozuSansyo
         ' wall amounts are copied unscaled.
         If Val(Text柱負担Z.Text) < 1 Then
             '質問がないようなら本当は確認がない方がよいのだからなくしてもよい
-            MessageBox.Show(ErM476, ErT601, _
+            MessageBox.Show(ml.ErM476, ml.ErT601, _
                      MessageBoxButtons.OK, MessageBoxIcon.Information, _
                      MessageBoxDefaultButton.Button1)
-            Text柱負担Z.Text = MzC476
+            Text柱負担Z.Text = ml.MzC476
             Text柱負担２階壁量21.Text = Text柱負担２階壁量.Text
             Text柱負担１階壁量11.Text = Text柱負担１階壁量.Text
             Text柱負担１階壁量12.Text = Text柱負担１階壁量2.Text
@@ -137,7 +137,7 @@ Partial Public Class SankozuSansyo
                 If Val(Text柱負担１階壁量11.Text) = w Then
                 Else
                     Text柱負担１階壁量11.Text = w
-                    MessageBox.Show(ErM477 + Text柱負担１階壁量11.Text, ErT601, _
+                    MessageBox.Show(ml.ErM477 + Text柱負担１階壁量11.Text, ml.ErT601, _
                                     MessageBoxButtons.OK, MessageBoxIcon.Information, _
                                     MessageBoxDefaultButton.Button1)
                 End If
@@ -162,9 +162,9 @@ Partial Public Class SankozuSansyo
                     Text柱負担１階壁量12.Text = w
                 End If
                 If FlagW = 1 Then
-                    MessageBox.Show(ErM478 + Text柱負担２階壁量21.Text + _
-                                    ErM479 + Text柱負担１階壁量11.Text + _
-                                    ErM47A + Text柱負担１階壁量12.Text, ErT601, _
+                    MessageBox.Show(ml.ErM478 + Text柱負担２階壁量21.Text + _
+                                    ml.ErM479 + Text柱負担１階壁量11.Text + _
+                                    ml.ErM47A + Text柱負担１階壁量12.Text, ml.ErT601, _
                                     MessageBoxButtons.OK, MessageBoxIcon.Information, _
                                     MessageBoxDefaultButton.Button1)
                 End If
@@ -172,8 +172,8 @@ Partial Public Class SankozuSansyo
         End If
 
         '元帳に転記　ｓｗ=0にて
-        maincad.Text柱負担Z.Text = Format(Val(Text柱負担Z.Text), KS032)               'Ｚ
-        maincad.Text柱負担Rt.Text = Format(Val(Text柱負担Rt.Text), KS032)             'Rt
+        maincad.Text柱負担Z.Text = Format(Val(Text柱負担Z.Text), ml.KS032)               'Ｚ
+        maincad.Text柱負担Rt.Text = Format(Val(Text柱負担Rt.Text), ml.KS032)             'Rt
         ' Only positive scaled values are copied. An empty or zero result leaves the main screen's
         ' values as they were. The 一般元重量 labels get the unscaled amounts.
         If Val(Text柱負担１階壁量11.Text) > 0 Then
@@ -208,10 +208,10 @@ Partial Public Class SankozuSansyo
 
     Private Sub Button軒上外壁説明設定_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button軒上外壁説明設定.Click
         ' Yes stores both descriptions and closes. No leaves the dialog open.
-        If MessageBox.Show(ErM470 & vbLf & _
-                            ErM471 & vbLf & _
-                            ErM472, _
-                                ErT530, _
+        If MessageBox.Show(ml.ErM470 & vbLf & _
+                            ml.ErM471 & vbLf & _
+                            ml.ErM472, _
+                                ml.ErT530, _
                 MessageBoxButtons.YesNo, MessageBoxIcon.Question, _
                 MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
             '上記Ｙｅｓの場合のメインの処理　＜＝＜＜
@@ -233,7 +233,7 @@ Partial Public Class SankozuSansyo
         ' The box can never stay checked. Unchecking raises this event again, but Checked is then
         ' False, so it does not loop.
         If Check方法2性能.Checked = True Then
-            MessageBox.Show(ErM47C, ErT601, _
+            MessageBox.Show(ml.ErM47C, ml.ErT601, _
                     MessageBoxButtons.OK, MessageBoxIcon.Information, _
                     MessageBoxDefaultButton.Button1)
             Check方法2性能.Checked = False

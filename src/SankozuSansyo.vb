@@ -96,7 +96,7 @@ Partial Public Class SankozuSansyo
             ' For a two-storey quick table with both floor areas zero, only an information message
             ' is shown. In that case Button早見表戻る keeps its state whatever HayamiHyoChk is.
             If Sankozu = 200 And Kaidate = 1 And Val(maincad.Text内訳Af1.Text) = 0 And Val(maincad.Text内訳Af2.Text) = 0 Then
-                MessageBox.Show(mjp, ғ, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.mjp, ml.ғ, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
             Else
                 If HayamiHyoChk = False Then
                     Button早見表戻る.Enabled = False
@@ -105,12 +105,12 @@ Partial Public Class SankozuSansyo
         End If
         If Sankozu = 1 Then
             If SetugoKekkaHyoji = 1 Then
-                Text = mjq() : Width = 396 : Height = 281
+                Text = ml.mjq() : Width = 396 : Height = 281
                 Group階数.Visible = True : Group直下率.Visible = True
                 Group隅部両方向.Visible = True : Group隅部片方向.Visible = True
                 Panel隅部判定表.Visible = True
             Else
-                Text = mjr() : Width = 396 : Height = 221
+                Text = ml.mjr() : Width = 396 : Height = 221
                 Group計算.Visible = True : Group階数.Visible = True
                 Group重心剛心.Visible = True
                 ' The performance calculation is disabled only when both TaiSinTokyu and
@@ -146,26 +146,26 @@ Partial Public Class SankozuSansyo
                 Label隅部注意書.Visible = True
             End If
         ElseIf Sankozu = 10 Then '通芯名変更
-            Text = mjs() : Width = 612 : Height = 348
+            Text = ml.mjs() : Width = 612 : Height = 348
             Button戻る.Left = 330 : Button戻る.Top = 286
             Button通芯変更.Left = 196 : Button通芯変更.Top = 286
             Group任意文字Ｘ.Visible = True : Group任意文字Ｙ.Visible = True : Button戻る.Visible = True : Button通芯変更.Visible = True
-            jff()
+            DGV_Write_Xsyoki()
         ElseIf Sankozu = 11 Then '任意軸名変更
-            Text = mjt() : Width = 612 : Height = 348
+            Text = ml.mjt() : Width = 612 : Height = 348
             Button戻る.Left = 330 : Button戻る.Top = 286
             Button設定.Left = 196 : Button設定.Top = 286
 
             Group任意文字Ｘ.Visible = True : Group任意文字Ｙ.Visible = True : Button設定.Visible = True : Button戻る.Visible = True
-            DataGridView任意Ｘ.Columns(0).HeaderText = kvw()
-            DataGridView任意Ｘ.Columns(1).HeaderText = kfw()
-            DataGridView任意Ｙ.Columns(0).HeaderText = kvw()
-            DataGridView任意Ｙ.Columns(1).HeaderText = kfx()
-            Group任意文字Ｘ.Text = mju()
-            Group任意文字Ｙ.Text = mjv()
+            DataGridView任意Ｘ.Columns(0).HeaderText = ml.kvw()
+            DataGridView任意Ｘ.Columns(1).HeaderText = ml.kfw()
+            DataGridView任意Ｙ.Columns(0).HeaderText = ml.kvw()
+            DataGridView任意Ｙ.Columns(1).HeaderText = ml.kfx()
+            Group任意文字Ｘ.Text = ml.mju()
+            Group任意文字Ｙ.Text = ml.mjv()
             jfg()
         ElseIf Sankozu = 30 Then '制震表
-            Text = lod() : Width = 396 : Height = 109
+            Text = ml.lod() : Width = 396 : Height = 109
             Panel制震金具表.Visible = True
             ' The counters are Object, so each + 1 below is late-bound; they start as boxed 0.
             For k1 = 0 To 1
@@ -187,23 +187,23 @@ Partial Public Class SankozuSansyo
 
             ' DanperBairitu is held times 100. For example, 250 shows 2.5 for one unit and 5 for
             ' two, before kfa formatting.
-            Label制震１倍率.Text = Format(DanperBairitu / 100, kfa)
-            Label制震２倍率.Text = Format((DanperBairitu * 2) / 100, kfa)
+            Label制震１倍率.Text = Format(DanperBairitu / 100, ml.kfa)
+            Label制震２倍率.Text = Format((DanperBairitu * 2) / 100, ml.kfa)
             Label制震Ｘ１箇所.Text = ij(0)
             Label制震Ｙ１箇所.Text = kj(0)
             Label制震Ｘ２箇所.Text = ij(1)
             Label制震Ｙ２箇所.Text = kj(1)
         ElseIf Sankozu = 100 Then '水平構面配置図
-            Text = mjw()
+            Text = ml.mjw()
             ShowInTaskbar = True
             ShowIcon = True
             FormBorderStyle = FormBorderStyle.Sizable
             Group水平構面仕様.Visible = True
             Check最前面.Checked = True
             Group水平構面仕様.Anchor = AnchorStyles.Left Or AnchorStyles.Top Or AnchorStyles.Bottom
-            Label仕様番号.Text = liy()
+            Label仕様番号.Text = ml.liy()
             SuiheiyukaNo = 1 : SuiheiyukaNo2 = 2
-            Label12.Text = Format(SuiheiyukaNo2, kfa)
+            Label12.Text = Format(SuiheiyukaNo2, ml.kfa)
 
             ' The 26-pixel image height sets the row height of ListView3 in detail view.
             Dim il1 As New ImageList
@@ -213,209 +213,209 @@ Partial Public Class SankozuSansyo
             ' Items are added with empty text into this 1-pixel first column; the sub-items fill
             ' the three visible columns.
             ListView3.Columns.Add("", 1, HorizontalAlignment.Left)
-            ListView3.Columns.Add(lvh, 50, HorizontalAlignment.Center)
-            ListView3.Columns.Add(mjx, 610, HorizontalAlignment.Left)
-            ListView3.Columns.Add(ldc, 75, HorizontalAlignment.Center)
+            ListView3.Columns.Add(ml.lvh, 50, HorizontalAlignment.Center)
+            ListView3.Columns.Add(ml.mjx, 610, HorizontalAlignment.Left)
+            ListView3.Columns.Add(ml.ldc, 75, HorizontalAlignment.Center)
 
             ' The 39 standard rows, indices 0 to 38, are added only when YukaBairituChk is False.
             ' The fixed indices 39 to 44 used below hold only when these rows were added first.
             If YukaBairituChk = False Then
                 ListView3.Items.Add("")
-                ListView3.Items(0).SubItems.Add(liy)
-                ListView3.Items(0).SubItems.Add(lvj)
-                ListView3.Items(0).SubItems.Add(lwd)
+                ListView3.Items(0).SubItems.Add(ml.liy)
+                ListView3.Items(0).SubItems.Add(ml.lvj)
+                ListView3.Items(0).SubItems.Add(ml.lwd)
 
                 ListView3.Items.Add("")
-                ListView3.Items(1).SubItems.Add(liw)
-                ListView3.Items(1).SubItems.Add(lvk)
-                ListView3.Items(1).SubItems.Add(lwe)
+                ListView3.Items(1).SubItems.Add(ml.liw)
+                ListView3.Items(1).SubItems.Add(ml.lvk)
+                ListView3.Items(1).SubItems.Add(ml.lwe)
 
                 ListView3.Items.Add("")
-                ListView3.Items(2).SubItems.Add(liu)
-                ListView3.Items(2).SubItems.Add(lvl)
-                ListView3.Items(2).SubItems.Add(lwf)
+                ListView3.Items(2).SubItems.Add(ml.liu)
+                ListView3.Items(2).SubItems.Add(ml.lvl)
+                ListView3.Items(2).SubItems.Add(ml.lwf)
 
                 ListView3.Items.Add("")
-                ListView3.Items(3).SubItems.Add(lis)
-                ListView3.Items(3).SubItems.Add(lvm)
-                ListView3.Items(3).SubItems.Add(lwg)
+                ListView3.Items(3).SubItems.Add(ml.lis)
+                ListView3.Items(3).SubItems.Add(ml.lvm)
+                ListView3.Items(3).SubItems.Add(ml.lwg)
 
                 ListView3.Items.Add("")
-                ListView3.Items(4).SubItems.Add(liq)
-                ListView3.Items(4).SubItems.Add(lvn)
-                ListView3.Items(4).SubItems.Add(lwh)
+                ListView3.Items(4).SubItems.Add(ml.liq)
+                ListView3.Items(4).SubItems.Add(ml.lvn)
+                ListView3.Items(4).SubItems.Add(ml.lwh)
 
                 ListView3.Items.Add("")
-                ListView3.Items(5).SubItems.Add(lio)
-                ListView3.Items(5).SubItems.Add(lvo)
-                ListView3.Items(5).SubItems.Add(lwi)
+                ListView3.Items(5).SubItems.Add(ml.lio)
+                ListView3.Items(5).SubItems.Add(ml.lvo)
+                ListView3.Items(5).SubItems.Add(ml.lwi)
 
                 ListView3.Items.Add("")
-                ListView3.Items(6).SubItems.Add(lim)
-                ListView3.Items(6).SubItems.Add(lvp)
-                ListView3.Items(6).SubItems.Add(lwj)
+                ListView3.Items(6).SubItems.Add(ml.lim)
+                ListView3.Items(6).SubItems.Add(ml.lvp)
+                ListView3.Items(6).SubItems.Add(ml.lwj)
 
                 ListView3.Items.Add("")
-                ListView3.Items(7).SubItems.Add(lik)
-                ListView3.Items(7).SubItems.Add(lvq)
-                ListView3.Items(7).SubItems.Add(lwk)
+                ListView3.Items(7).SubItems.Add(ml.lik)
+                ListView3.Items(7).SubItems.Add(ml.lvq)
+                ListView3.Items(7).SubItems.Add(ml.lwk)
 
                 ListView3.Items.Add("")
-                ListView3.Items(8).SubItems.Add(miq)
-                ListView3.Items(8).SubItems.Add(lvr)
-                ListView3.Items(8).SubItems.Add(lwl)
+                ListView3.Items(8).SubItems.Add(ml.miq)
+                ListView3.Items(8).SubItems.Add(ml.lvr)
+                ListView3.Items(8).SubItems.Add(ml.lwl)
 
                 ListView3.Items.Add("")
-                ListView3.Items(9).SubItems.Add(mir)
-                ListView3.Items(9).SubItems.Add(lvs)
-                ListView3.Items(9).SubItems.Add(tpw)
+                ListView3.Items(9).SubItems.Add(ml.mir)
+                ListView3.Items(9).SubItems.Add(ml.lvs)
+                ListView3.Items(9).SubItems.Add(ml.tpw)
 
                 ListView3.Items.Add("")
-                ListView3.Items(10).SubItems.Add(mis)
-                ListView3.Items(10).SubItems.Add(lvt)
-                ListView3.Items(10).SubItems.Add(Ы)
+                ListView3.Items(10).SubItems.Add(ml.mis)
+                ListView3.Items(10).SubItems.Add(ml.lvt)
+                ListView3.Items(10).SubItems.Add(ml.Ы)
 
                 ListView3.Items.Add("")
-                ListView3.Items(11).SubItems.Add(mit)
-                ListView3.Items(11).SubItems.Add(lvu)
-                ListView3.Items(11).SubItems.Add(lwm)
+                ListView3.Items(11).SubItems.Add(ml.mit)
+                ListView3.Items(11).SubItems.Add(ml.lvu)
+                ListView3.Items(11).SubItems.Add(ml.lwm)
 
                 ListView3.Items.Add("")
-                ListView3.Items(12).SubItems.Add(miu)
-                ListView3.Items(12).SubItems.Add(lvv)
-                ListView3.Items(12).SubItems.Add(Ф)
+                ListView3.Items(12).SubItems.Add(ml.miu)
+                ListView3.Items(12).SubItems.Add(ml.lvv)
+                ListView3.Items(12).SubItems.Add(ml.Ф)
 
                 ListView3.Items.Add("")
-                ListView3.Items(13).SubItems.Add(miv)
-                ListView3.Items(13).SubItems.Add(lvw)
-                ListView3.Items(13).SubItems.Add(lwn)
+                ListView3.Items(13).SubItems.Add(ml.miv)
+                ListView3.Items(13).SubItems.Add(ml.lvw)
+                ListView3.Items(13).SubItems.Add(ml.lwn)
 
                 ListView3.Items.Add("")
-                ListView3.Items(14).SubItems.Add(miw)
-                ListView3.Items(14).SubItems.Add(lvx)
-                ListView3.Items(14).SubItems.Add(lwi)
+                ListView3.Items(14).SubItems.Add(ml.miw)
+                ListView3.Items(14).SubItems.Add(ml.lvx)
+                ListView3.Items(14).SubItems.Add(ml.lwi)
 
                 ListView3.Items.Add("")
-                ListView3.Items(15).SubItems.Add(mix)
-                ListView3.Items(15).SubItems.Add(lvy)
-                ListView3.Items(15).SubItems.Add(lwi)
+                ListView3.Items(15).SubItems.Add(ml.mix)
+                ListView3.Items(15).SubItems.Add(ml.lvy)
+                ListView3.Items(15).SubItems.Add(ml.lwi)
 
                 ListView3.Items.Add("")
-                ListView3.Items(16).SubItems.Add(miy)
-                ListView3.Items(16).SubItems.Add(lvz)
-                ListView3.Items(16).SubItems.Add(Ъ)
+                ListView3.Items(16).SubItems.Add(ml.miy)
+                ListView3.Items(16).SubItems.Add(ml.lvz)
+                ListView3.Items(16).SubItems.Add(ml.Ъ)
 
                 ListView3.Items.Add("")
-                ListView3.Items(17).SubItems.Add(tql)
-                ListView3.Items(17).SubItems.Add(lwa)
-                ListView3.Items(17).SubItems.Add(lwn)
+                ListView3.Items(17).SubItems.Add(ml.tql)
+                ListView3.Items(17).SubItems.Add(ml.lwa)
+                ListView3.Items(17).SubItems.Add(ml.lwn)
 
                 ListView3.Items.Add("")
-                ListView3.Items(18).SubItems.Add(miz)
-                ListView3.Items(18).SubItems.Add(lwb)
-                ListView3.Items(18).SubItems.Add(lwn)
+                ListView3.Items(18).SubItems.Add(ml.miz)
+                ListView3.Items(18).SubItems.Add(ml.lwb)
+                ListView3.Items(18).SubItems.Add(ml.lwn)
 
                 ListView3.Items.Add("")
-                ListView3.Items(19).SubItems.Add(mja)
-                ListView3.Items(19).SubItems.Add(lwc)
-                ListView3.Items(19).SubItems.Add(lwo)
+                ListView3.Items(19).SubItems.Add(ml.mja)
+                ListView3.Items(19).SubItems.Add(ml.lwc)
+                ListView3.Items(19).SubItems.Add(ml.lwo)
 
                 ' Row 20 puts lme in every column, the same pattern used by the row that precedes
                 ' the custom specs.
                 ListView3.Items.Add("")
-                ListView3.Items(20).SubItems.Add(lme)
-                ListView3.Items(20).SubItems.Add(lme)
-                ListView3.Items(20).SubItems.Add(lme)
+                ListView3.Items(20).SubItems.Add(ml.lme)
+                ListView3.Items(20).SubItems.Add(ml.lme)
+                ListView3.Items(20).SubItems.Add(ml.lme)
 
                 ListView3.Items.Add("")
-                ListView3.Items(21).SubItems.Add(Б)
-                ListView3.Items(21).SubItems.Add(mjy)
-                ListView3.Items(21).SubItems.Add(Т)
+                ListView3.Items(21).SubItems.Add(ml.Б)
+                ListView3.Items(21).SubItems.Add(ml.mjy)
+                ListView3.Items(21).SubItems.Add(ml.Т)
 
                 ListView3.Items.Add("")
-                ListView3.Items(22).SubItems.Add(Џ)
-                ListView3.Items(22).SubItems.Add(mjz)
-                ListView3.Items(22).SubItems.Add(Ц)
+                ListView3.Items(22).SubItems.Add(ml.Џ)
+                ListView3.Items(22).SubItems.Add(ml.mjz)
+                ListView3.Items(22).SubItems.Add(ml.Ц)
 
                 ListView3.Items.Add("")
-                ListView3.Items(23).SubItems.Add(Ќ)
-                ListView3.Items(23).SubItems.Add(mka)
-                ListView3.Items(23).SubItems.Add(Ъ)
+                ListView3.Items(23).SubItems.Add(ml.Ќ)
+                ListView3.Items(23).SubItems.Add(ml.mka)
+                ListView3.Items(23).SubItems.Add(ml.Ъ)
 
                 ListView3.Items.Add("")
-                ListView3.Items(24).SubItems.Add(Њ)
-                ListView3.Items(24).SubItems.Add(mkb)
-                ListView3.Items(24).SubItems.Add(У)
+                ListView3.Items(24).SubItems.Add(ml.Њ)
+                ListView3.Items(24).SubItems.Add(ml.mkb)
+                ListView3.Items(24).SubItems.Add(ml.У)
 
                 ListView3.Items.Add("")
-                ListView3.Items(25).SubItems.Add(Ј)
-                ListView3.Items(25).SubItems.Add(mkc)
-                ListView3.Items(25).SubItems.Add(tpw)
+                ListView3.Items(25).SubItems.Add(ml.Ј)
+                ListView3.Items(25).SubItems.Add(ml.mkc)
+                ListView3.Items(25).SubItems.Add(ml.tpw)
 
                 ListView3.Items.Add("")
-                ListView3.Items(26).SubItems.Add(І)
-                ListView3.Items(26).SubItems.Add(mkd)
-                ListView3.Items(26).SubItems.Add(Ы)
+                ListView3.Items(26).SubItems.Add(ml.І)
+                ListView3.Items(26).SubItems.Add(ml.mkd)
+                ListView3.Items(26).SubItems.Add(ml.Ы)
 
                 ListView3.Items.Add("")
-                ListView3.Items(27).SubItems.Add(mke)
-                ListView3.Items(27).SubItems.Add(mkf)
-                ListView3.Items(27).SubItems.Add(Ф)
+                ListView3.Items(27).SubItems.Add(ml.mke)
+                ListView3.Items(27).SubItems.Add(ml.mkf)
+                ListView3.Items(27).SubItems.Add(ml.Ф)
 
                 ListView3.Items.Add("")
-                ListView3.Items(28).SubItems.Add(mkg)
-                ListView3.Items(28).SubItems.Add(mkh)
-                ListView3.Items(28).SubItems.Add(Ш)
+                ListView3.Items(28).SubItems.Add(ml.mkg)
+                ListView3.Items(28).SubItems.Add(ml.mkh)
+                ListView3.Items(28).SubItems.Add(ml.Ш)
 
                 ListView3.Items.Add("")
-                ListView3.Items(29).SubItems.Add(mki)
-                ListView3.Items(29).SubItems.Add(mkj)
-                ListView3.Items(29).SubItems.Add(Ь)
+                ListView3.Items(29).SubItems.Add(ml.mki)
+                ListView3.Items(29).SubItems.Add(ml.mkj)
+                ListView3.Items(29).SubItems.Add(ml.Ь)
 
                 ListView3.Items.Add("")
-                ListView3.Items(30).SubItems.Add(kqp)
-                ListView3.Items(30).SubItems.Add(mkk)
-                ListView3.Items(30).SubItems.Add(Т)
+                ListView3.Items(30).SubItems.Add(ml.kqp)
+                ListView3.Items(30).SubItems.Add(ml.mkk)
+                ListView3.Items(30).SubItems.Add(ml.Т)
 
                 ListView3.Items.Add("")
-                ListView3.Items(31).SubItems.Add(kqm)
-                ListView3.Items(31).SubItems.Add(mkl)
-                ListView3.Items(31).SubItems.Add(Ц)
+                ListView3.Items(31).SubItems.Add(ml.kqm)
+                ListView3.Items(31).SubItems.Add(ml.mkl)
+                ListView3.Items(31).SubItems.Add(ml.Ц)
 
                 ListView3.Items.Add("")
-                ListView3.Items(32).SubItems.Add(kqj)
-                ListView3.Items(32).SubItems.Add(mkm)
-                ListView3.Items(32).SubItems.Add(Ъ)
+                ListView3.Items(32).SubItems.Add(ml.kqj)
+                ListView3.Items(32).SubItems.Add(ml.mkm)
+                ListView3.Items(32).SubItems.Add(ml.Ъ)
 
                 ListView3.Items.Add("")
-                ListView3.Items(33).SubItems.Add(kqg)
-                ListView3.Items(33).SubItems.Add(mkn)
-                ListView3.Items(33).SubItems.Add(У)
+                ListView3.Items(33).SubItems.Add(ml.kqg)
+                ListView3.Items(33).SubItems.Add(ml.mkn)
+                ListView3.Items(33).SubItems.Add(ml.У)
 
                 ListView3.Items.Add("")
-                ListView3.Items(34).SubItems.Add(kqd)
-                ListView3.Items(34).SubItems.Add(mko)
-                ListView3.Items(34).SubItems.Add(tpw)
+                ListView3.Items(34).SubItems.Add(ml.kqd)
+                ListView3.Items(34).SubItems.Add(ml.mko)
+                ListView3.Items(34).SubItems.Add(ml.tpw)
 
                 ListView3.Items.Add("")
-                ListView3.Items(35).SubItems.Add(kqa)
-                ListView3.Items(35).SubItems.Add(mkp)
-                ListView3.Items(35).SubItems.Add(Ы)
+                ListView3.Items(35).SubItems.Add(ml.kqa)
+                ListView3.Items(35).SubItems.Add(ml.mkp)
+                ListView3.Items(35).SubItems.Add(ml.Ы)
 
                 ListView3.Items.Add("")
-                ListView3.Items(36).SubItems.Add(kpx)
-                ListView3.Items(36).SubItems.Add(mkq)
-                ListView3.Items(36).SubItems.Add(Ф)
+                ListView3.Items(36).SubItems.Add(ml.kpx)
+                ListView3.Items(36).SubItems.Add(ml.mkq)
+                ListView3.Items(36).SubItems.Add(ml.Ф)
 
                 ListView3.Items.Add("")
-                ListView3.Items(37).SubItems.Add(kpu)
-                ListView3.Items(37).SubItems.Add(mkr)
-                ListView3.Items(37).SubItems.Add(Ш)
+                ListView3.Items(37).SubItems.Add(ml.kpu)
+                ListView3.Items(37).SubItems.Add(ml.mkr)
+                ListView3.Items(37).SubItems.Add(ml.Ш)
 
                 ListView3.Items.Add("")
-                ListView3.Items(38).SubItems.Add(kpr)
-                ListView3.Items(38).SubItems.Add(mks)
-                ListView3.Items(38).SubItems.Add(Ь)
+                ListView3.Items(38).SubItems.Add(ml.kpr)
+                ListView3.Items(38).SubItems.Add(ml.mks)
+                ListView3.Items(38).SubItems.Add(ml.Ь)
 
             End If
 
@@ -425,57 +425,57 @@ Partial Public Class SankozuSansyo
             For k1 = 0 To 4
                 If TokuYukaSiyo(k1, 0) <> "" Or Val(TokuYukaSiyo(k1, 1)) > 0 Then
                     ListView3.Items.Add("")
-                    ListView3.Items(39).SubItems.Add(lme)
-                    ListView3.Items(39).SubItems.Add(lme)
-                    ListView3.Items(39).SubItems.Add(lme)
+                    ListView3.Items(39).SubItems.Add(ml.lme)
+                    ListView3.Items(39).SubItems.Add(ml.lme)
+                    ListView3.Items(39).SubItems.Add(ml.lme)
 
                     ListView3.Items.Add("")
-                    ListView3.Items(40).SubItems.Add(kpi)
+                    ListView3.Items(40).SubItems.Add(ml.kpi)
                     ' The method named by mkt is invoked late-bound on the sub-item collection,
                     ' with the spec name as its argument.
-                    CallByName(ListView3.Items(40).SubItems, mkt, CallType.Method, TokuYukaSiyo(0, 0))
+                    CallByName(ListView3.Items(40).SubItems, ml.mkt, CallType.Method, TokuYukaSiyo(0, 0))
                     ' A value is formatted only when it is positive; zero, negative or non-numeric
                     ' text shows lme instead.
                     If Val(TokuYukaSiyo(0, 1)) > 0 Then
-                        ListView3.Items(40).SubItems.Add(Format(Val(TokuYukaSiyo(0, 1)), kfa))
+                        ListView3.Items(40).SubItems.Add(Format(Val(TokuYukaSiyo(0, 1)), ml.kfa))
                     Else
-                        ListView3.Items(40).SubItems.Add(lme)
+                        ListView3.Items(40).SubItems.Add(ml.lme)
                     End If
 
                     ListView3.Items.Add("")
-                    ListView3.Items(41).SubItems.Add(kpf)
-                    CallByName(ListView3.Items(41).SubItems, mkt, CallType.Method, TokuYukaSiyo(1, 0))
+                    ListView3.Items(41).SubItems.Add(ml.kpf)
+                    CallByName(ListView3.Items(41).SubItems, ml.mkt, CallType.Method, TokuYukaSiyo(1, 0))
                     If Val(TokuYukaSiyo(1, 1)) > 0 Then
-                        ListView3.Items(41).SubItems.Add(Format(Val(TokuYukaSiyo(1, 1)), kfa))
+                        ListView3.Items(41).SubItems.Add(Format(Val(TokuYukaSiyo(1, 1)), ml.kfa))
                     Else
-                        ListView3.Items(41).SubItems.Add(lme)
+                        ListView3.Items(41).SubItems.Add(ml.lme)
                     End If
 
                     ListView3.Items.Add("")
-                    ListView3.Items(42).SubItems.Add(kpc)
-                    CallByName(ListView3.Items(42).SubItems, mkt, CallType.Method, TokuYukaSiyo(2, 0))
+                    ListView3.Items(42).SubItems.Add(ml.kpc)
+                    CallByName(ListView3.Items(42).SubItems, ml.mkt, CallType.Method, TokuYukaSiyo(2, 0))
                     If Val(TokuYukaSiyo(2, 1)) > 0 Then
-                        ListView3.Items(42).SubItems.Add(Format(Val(TokuYukaSiyo(2, 1)), kfa))
+                        ListView3.Items(42).SubItems.Add(Format(Val(TokuYukaSiyo(2, 1)), ml.kfa))
                     Else
-                        ListView3.Items(42).SubItems.Add(lme)
+                        ListView3.Items(42).SubItems.Add(ml.lme)
                     End If
 
                     ListView3.Items.Add("")
-                    ListView3.Items(43).SubItems.Add(koz)
-                    CallByName(ListView3.Items(43).SubItems, mkt, CallType.Method, TokuYukaSiyo(3, 0))
+                    ListView3.Items(43).SubItems.Add(ml.koz)
+                    CallByName(ListView3.Items(43).SubItems, ml.mkt, CallType.Method, TokuYukaSiyo(3, 0))
                     If Val(TokuYukaSiyo(3, 1)) > 0 Then
-                        ListView3.Items(43).SubItems.Add(Format(Val(TokuYukaSiyo(3, 1)), kfa))
+                        ListView3.Items(43).SubItems.Add(Format(Val(TokuYukaSiyo(3, 1)), ml.kfa))
                     Else
-                        ListView3.Items(43).SubItems.Add(lme)
+                        ListView3.Items(43).SubItems.Add(ml.lme)
                     End If
 
                     ListView3.Items.Add("")
-                    ListView3.Items(44).SubItems.Add(kow)
-                    CallByName(ListView3.Items(44).SubItems, mkt, CallType.Method, TokuYukaSiyo(4, 0))
+                    ListView3.Items(44).SubItems.Add(ml.kow)
+                    CallByName(ListView3.Items(44).SubItems, ml.mkt, CallType.Method, TokuYukaSiyo(4, 0))
                     If Val(TokuYukaSiyo(4, 1)) > 0 Then
-                        ListView3.Items(44).SubItems.Add(Format(Val(TokuYukaSiyo(4, 1)), kfa))
+                        ListView3.Items(44).SubItems.Add(Format(Val(TokuYukaSiyo(4, 1)), ml.kfa))
                     Else
-                        ListView3.Items(44).SubItems.Add(lme)
+                        ListView3.Items(44).SubItems.Add(ml.lme)
                     End If
                     Exit For
                 End If
@@ -487,7 +487,7 @@ Partial Public Class SankozuSansyo
             Width = 500 : Height = 345
             Group早見表ZEH.Width = 487 : Group早見表ZEH.Height = 310
 
-            Text = mku()
+            Text = ml.mku()
             ShowInTaskbar = True
             ShowIcon = True
             FormBorderStyle = FormBorderStyle.Sizable
@@ -497,12 +497,12 @@ Partial Public Class SankozuSansyo
                 ' The ratio is shown only when both floor areas are positive; otherwise the label
                 ' keeps its prior text.
                 If fl1 > 0 And fl2 > 0 Then
-                    Label１階床.Text = Format(fl1, kfa)
-                    Label２階床.Text = Format(fl2, kfa)
+                    Label１階床.Text = Format(fl1, ml.kfa)
+                    Label２階床.Text = Format(fl2, ml.kfa)
                     ' The ratio rounds up unless the fraction is below 0.1. For example, 1F 100
                     ' and 2F 65.2 gives Fix(66.1) = 66, while 2F 65.05 gives Fix(65.95) = 65. An
                     ' exact 80 stays 80.
-                    Label床面積比.Text = Fix(fl2 * 100 / fl1 + 0.9) & mkv()
+                    Label床面積比.Text = Fix(fl2 * 100 / fl1 + 0.9) & ml.mkv()
                 End If
             Else
                 Label16.Visible = False : Label17.Visible = False : Label18.Visible = False : Label１階床.Visible = False : Label２階床.Visible = False : Label床面積比.Visible = False
@@ -550,7 +550,7 @@ Partial Public Class SankozuSansyo
                     ' selects 04, up to 80 to 99 selects 09, exactly 100 selects 10, and 101 to
                     ' 120 selects 12. Above 120, no band is checked.
                     If Label床面積比.Text <> "" Then
-                        bb1 = Trim(Microsoft.VisualBasic.Left(Label床面積比.Text, InStr(Label床面積比.Text, mfo) - 1))
+                        bb1 = Trim(Microsoft.VisualBasic.Left(Label床面積比.Text, InStr(Label床面積比.Text, ml.mfo) - 1))
                         fl1 = Val(bb1)
                         If fl1 < 20 Then
                             Radio床面積比02.Checked = True
@@ -629,7 +629,7 @@ Partial Public Class SankozuSansyo
                         End If
                     End If
                     If Label床面積比.Text <> "" Then
-                        bb1 = Trim(Microsoft.VisualBasic.Left(Label床面積比.Text, InStr(Label床面積比.Text, mfo) - 1))
+                        bb1 = Trim(Microsoft.VisualBasic.Left(Label床面積比.Text, InStr(Label床面積比.Text, ml.mfo) - 1))
                         fl1 = Val(bb1)
                         If fl1 < 20 Then
                             jj2 = 0
@@ -651,74 +651,74 @@ Partial Public Class SankozuSansyo
             End If
             '201907
             If Kaidate = 0 Then
-                Label48.Text = mkw()
-                Radio階高1.Text = mkx()
-                Radio階高2.Text = mky()
-                Radio階高3.Text = mkz()
+                Label48.Text = ml.mkw()
+                Radio階高1.Text = ml.mkx()
+                Radio階高2.Text = ml.mky()
+                Radio階高3.Text = ml.mkz()
                 ' For a single storey, HayamiMensekiHi is reset to 0. The final check compares it
                 ' only for two storeys.
                 GroupBox1.Enabled = False : HayamiMensekiHi = 0
             Else
-                Label48.Text = mla()
-                Radio階高1.Text = mlb()
-                Radio階高2.Text = mlc()
-                Radio階高3.Text = mld()
+                Label48.Text = ml.mla()
+                Radio階高1.Text = ml.mlb()
+                Radio階高2.Text = ml.mlc()
+                Radio階高3.Text = ml.mld()
             End If
 
             Group早見表ZEH.Visible = True
-            ListBox3.Items.Add(mle)
-            ListBox3.Items.Add(mlf)
-            ListBox3.Items.Add(mlg)
-            ListBox3.Items.Add(mlh)
-            ListBox3.Items.Add(mli)
-            ListBox3.Items.Add(mlj)
-            ListBox3.Items.Add(mlk)
-            ListBox3.Items.Add(mll)
-            ListBox3.Items.Add(mlm)
-            ListBox3.Items.Add(mln)
-            ListBox3.Items.Add(mlo)
-            ListBox3.Items.Add(mlp)
-            ListBox3.Items.Add(mlq)
-            ListBox3.Items.Add(mlr)
-            ListBox3.Items.Add(mls)
+            ListBox3.Items.Add(ml.mle)
+            ListBox3.Items.Add(ml.mlf)
+            ListBox3.Items.Add(ml.mlg)
+            ListBox3.Items.Add(ml.mlh)
+            ListBox3.Items.Add(ml.mli)
+            ListBox3.Items.Add(ml.mlj)
+            ListBox3.Items.Add(ml.mlk)
+            ListBox3.Items.Add(ml.mll)
+            ListBox3.Items.Add(ml.mlm)
+            ListBox3.Items.Add(ml.mln)
+            ListBox3.Items.Add(ml.mlo)
+            ListBox3.Items.Add(ml.mlp)
+            ListBox3.Items.Add(ml.mlq)
+            ListBox3.Items.Add(ml.mlr)
+            ListBox3.Items.Add(ml.mls)
             ' ListBox3 holds exactly 15 entries, so ListBoxSelectNo must be -1 to 14.
             ' SelectedIndex rejects any other value.
             ListBox3.SelectedIndex = ListBoxSelectNo
-            Text地域係数.Text = Format(早見地域係数, kfa) '2011,2,23
+            Text地域係数.Text = Format(早見地域係数, ml.kfa) '2011,2,23
         ElseIf Sankozu = 210 Then '太陽光発電設定
         ElseIf Sankozu = 220 Then '表計算ツール用樹種設定
             Width = 615 : Height = 435
             Group表計算ツール入力.Width = 600 : Group表計算ツール入力.Height = 400
 
-            Text = mlt()
+            Text = ml.mlt()
             ShowInTaskbar = True
             ShowIcon = True
             FormBorderStyle = FormBorderStyle.Sizable
-            Combo柱負担屋根仕様.Items.Add(mlu)
-            Combo柱負担屋根仕様.Items.Add(mlv)
-            Combo柱負担屋根仕様.Items.Add(mlw)
+            Combo柱負担屋根仕様.Items.Add(ml.mlu)
+            Combo柱負担屋根仕様.Items.Add(ml.mlv)
+            Combo柱負担屋根仕様.Items.Add(ml.mlw)
             Combo柱負担屋根仕様.Items.Add("")
 
-            Combo柱負担外壁仕様.Items.Add(mlx)
-            Combo柱負担外壁仕様.Items.Add(mly)
-            Combo柱負担外壁仕様.Items.Add(mim)
-            Combo柱負担外壁仕様.Items.Add(min)
-            Combo柱負担外壁仕様.Items.Add(mio)
+            Combo柱負担外壁仕様.Items.Add(ml.mlx)
+            Combo柱負担外壁仕様.Items.Add(ml.mly)
+            Combo柱負担外壁仕様.Items.Add(ml.mim)
+            Combo柱負担外壁仕様.Items.Add(ml.min)
+            Combo柱負担外壁仕様.Items.Add(ml.mio)
             Combo柱負担外壁仕様.Items.Add("")
 
-            Combo柱負担太陽光.Items.Add(mlz)
-            Combo柱負担太陽光.Items.Add(mma)
-            Combo柱負担太陽光.Items.Add(mmb)
+            Combo柱負担太陽光.Items.Add(ml.mlz)
+            Combo柱負担太陽光.Items.Add(ml.mma)
+            Combo柱負担太陽光.Items.Add(ml.mmb)
             Combo柱負担太陽光.Items.Add("")
 
             If maincad.Text柱負担Z.Text = "" Then
                 '2019,4,23
                 If Val(KankyoSettei(85)) = 0 Then
-                    maincad.Text柱負担Z.Text = lwf()
+                    maincad.Text柱負担Z.Text = ml.lwf()
                 ElseIf Val(KankyoSettei(85)) < 1 Then
-                    maincad.Text柱負担Z.Text = lwf()
+                    maincad.Text柱負担Z.Text = ml.lwf()
                 Else
-                    maincad.Text柱負担Z.Text = Format(Val(KankyoSettei(85)), kfa)
+                    maincad.Text柱負担Z.Text = Format(Val(KankyoSettei(85)), ml.kfa)
                 End If
             End If
 
@@ -830,12 +830,12 @@ Partial Public Class SankozuSansyo
             End If
             If Kaidate = 0 Then
                 ' Millimetres become metres, so 2900 is formatted with lmt as 2.9.
-                Text柱負担１階階高.Text = Format(Val(maincad.Text階高平家.Text) / 1000, lmt)
+                Text柱負担１階階高.Text = Format(Val(maincad.Text階高平家.Text) / 1000, ml.lmt)
                 Text柱負担１階床面積.Text = maincad.Text内訳Af1.Text
             ElseIf Kaidate = 1 Then
-                Text柱負担１階階高.Text = Format(Val(maincad.Text階高１階.Text) / 1000, lmt)
+                Text柱負担１階階高.Text = Format(Val(maincad.Text階高１階.Text) / 1000, ml.lmt)
                 Text柱負担１階床面積.Text = maincad.Text内訳Af1.Text
-                Text柱負担２階階高.Text = Format(Val(maincad.Text階高２階.Text) / 1000, lmt)
+                Text柱負担２階階高.Text = Format(Val(maincad.Text階高２階.Text) / 1000, ml.lmt)
                 Text柱負担２階床面積.Text = maincad.Text内訳Af2.Text
             End If
             ' When method 2 performance is on in the main window, the controls are left as they
@@ -876,7 +876,7 @@ Partial Public Class SankozuSansyo
             Width = 605 : Height = 425
             Group軒上外壁説明.Width = 590 : Group軒上外壁説明.Height = 390
             Group軒上外壁説明.Visible = True
-            Text = mmc()
+            Text = ml.mmc()
             ShowInTaskbar = True
             ShowIcon = True
             FormBorderStyle = FormBorderStyle.Sizable
@@ -895,16 +895,16 @@ Partial Public Class SankozuSansyo
                 ' j1 stays 0 when a height is zero or above 3200, so any saved HayamiKaidaka then
                 ' warns. No follow-up message is shown in that case, because only 1 to 3 have one.
                 If HayamiKaidaka <> j1 Then
-                    MessageBox.Show(mmd(), ª, MessageBoxButtons.OK, _
+                    MessageBox.Show(ml.mmd(), ml.ª, MessageBoxButtons.OK, _
                            MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                     If j1 = 1 Then
-                        MessageBox.Show(mme(), ғ, MessageBoxButtons.OK, _
+                        MessageBox.Show(ml.mme(), ml.ғ, MessageBoxButtons.OK, _
                                MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                     ElseIf j1 = 2 Then
-                        MessageBox.Show(mmf(), ғ, MessageBoxButtons.OK, _
+                        MessageBox.Show(ml.mmf(), ml.ғ, MessageBoxButtons.OK, _
                                MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                     ElseIf j1 = 3 Then
-                        MessageBox.Show(mmg(), ғ, MessageBoxButtons.OK, _
+                        MessageBox.Show(ml.mmg(), ml.ғ, MessageBoxButtons.OK, _
                                MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                     End If
                 End If
@@ -912,28 +912,28 @@ Partial Public Class SankozuSansyo
                     ' The floor-area ratio is compared only for two storeys, since jj2 is computed
                     ' only then.
                     If HayamiMensekiHi <> jj2 Then
-                        MessageBox.Show(mmh(), ª, MessageBoxButtons.OK, _
+                        MessageBox.Show(ml.mmh(), ml.ª, MessageBoxButtons.OK, _
                                MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                         If jj2 = 0 Then
-                            MessageBox.Show(mmi(), ғ, MessageBoxButtons.OK, _
+                            MessageBox.Show(ml.mmi(), ml.ғ, MessageBoxButtons.OK, _
                                    MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                         ElseIf jj2 = 1 Then
-                            MessageBox.Show(mmj(), ғ, MessageBoxButtons.OK, _
+                            MessageBox.Show(ml.mmj(), ml.ғ, MessageBoxButtons.OK, _
                                    MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                         ElseIf jj2 = 2 Then
-                            MessageBox.Show(mmk(), ғ, MessageBoxButtons.OK, _
+                            MessageBox.Show(ml.mmk(), ml.ғ, MessageBoxButtons.OK, _
                                    MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                         ElseIf jj2 = 3 Then
-                            MessageBox.Show(mml(), ғ, MessageBoxButtons.OK, _
+                            MessageBox.Show(ml.mml(), ml.ғ, MessageBoxButtons.OK, _
                                    MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                         ElseIf jj2 = 4 Then
-                            MessageBox.Show(mmm(), ғ, MessageBoxButtons.OK, _
+                            MessageBox.Show(ml.mmm(), ml.ғ, MessageBoxButtons.OK, _
                                    MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                         ElseIf jj2 = 5 Then
-                            MessageBox.Show(mmn(), ғ, MessageBoxButtons.OK, _
+                            MessageBox.Show(ml.mmn(), ml.ғ, MessageBoxButtons.OK, _
                                    MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                         ElseIf jj2 = 6 Then
-                            MessageBox.Show(mmo(), ғ, MessageBoxButtons.OK, _
+                            MessageBox.Show(ml.mmo(), ml.ғ, MessageBoxButtons.OK, _
                                    MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                         End If
                     End If

@@ -19,7 +19,7 @@ Partial Public Class SetugoKekka
         Dim wdouble As Object
         Dim b As Bitmap
         Dim canGraphic As Graphics
-        Dim SetFont As New Font(FontName, 9, FontStyle.Regular)
+        Dim SetFont As New Font(ml.FontName, 9, FontStyle.Regular)
         Dim SFmt As New StringFormat
         Dim TF(2) As Object
         Dim SP As SizeF
@@ -61,7 +61,7 @@ Partial Public Class SetugoKekka
                     ' Rows whose column 10 equals kqp and whose column 15 is positive are left out
                     ' of this list. The same test sets wyouso below, and those rows appear only in
                     ' the second table.
-                    If (kariText = kqp And Val(CadData(i, 15)) > 0) Then
+                    If (kariText = ml.kqp And Val(CadData(i, 15)) > 0) Then
                     Else
                         KabeSiyoCount = KabeSiyoCount + 1
                         ' The list holds at most 30 entries, in rows 1 to 30. The 31st distinct
@@ -93,7 +93,7 @@ jbs:
                         Next
                     End If
                     kariText = CadData(i, 10)
-                    If (kariText = kqp And Val(CadData(i, 15)) > 0) Then
+                    If (kariText = ml.kqp And Val(CadData(i, 15)) > 0) Then
                     Else
                         KabeSiyoCount = KabeSiyoCount + 1
                         If KabeSiyoCount > 30 Then
@@ -148,133 +148,133 @@ jbs1:
                                 ' column 10. A combination not listed leaves column 3 unchanged.
                                 If Val(CadData(i, 9)) = 1 Then
                                     If CadData(i, 10) = 1 Or CadData(i, 10) = 2 Then
-                                        KabeSiyoDBichi(j, 3) = liy
+                                        KabeSiyoDBichi(j, 3) = ml.liy
                                     ElseIf CadData(i, 10) = 4 Then
-                                        KabeSiyoDBichi(j, 3) = liw
+                                        KabeSiyoDBichi(j, 3) = ml.liw
                                     End If
 
                                 ElseIf Val(CadData(i, 9)) = 1.5 Then
                                     If CadData(i, 10) = 1 Or CadData(i, 10) = 2 Then
-                                        KabeSiyoDBichi(j, 3) = liy
+                                        KabeSiyoDBichi(j, 3) = ml.liy
                                     ElseIf CadData(i, 10) = 4 Then
-                                        KabeSiyoDBichi(j, 3) = liw
+                                        KabeSiyoDBichi(j, 3) = ml.liw
                                     ElseIf CadData(i, 10) = 5 Or CadData(i, 10) = 6 Then
-                                        KabeSiyoDBichi(j, 3) = liu
+                                        KabeSiyoDBichi(j, 3) = ml.liu
                                     ElseIf CadData(i, 10) = 8 Then
-                                        KabeSiyoDBichi(j, 3) = lis
+                                        KabeSiyoDBichi(j, 3) = ml.lis
                                     End If
 
                                 ElseIf Val(CadData(i, 9)) = 2 Then
                                     If CadData(i, 10) = 1 Or CadData(i, 10) = 2 Then
-                                        KabeSiyoDBichi(j, 3) = liy
+                                        KabeSiyoDBichi(j, 3) = ml.liy
                                     ElseIf CadData(i, 10) = 3 Then
-                                        KabeSiyoDBichi(j, 3) = liw
+                                        KabeSiyoDBichi(j, 3) = ml.liw
                                     ElseIf CadData(i, 10) = 4 Then
-                                        KabeSiyoDBichi(j, 3) = liu
+                                        KabeSiyoDBichi(j, 3) = ml.liu
                                     ElseIf CadData(i, 10) = 5 Or CadData(i, 10) = 6 Then
-                                        KabeSiyoDBichi(j, 3) = lis
+                                        KabeSiyoDBichi(j, 3) = ml.lis
                                     ElseIf CadData(i, 10) = 8 Then
-                                        KabeSiyoDBichi(j, 3) = liq
+                                        KabeSiyoDBichi(j, 3) = ml.liq
                                     End If
 
                                 ElseIf Val(CadData(i, 9)) = 2.5 Then
                                     If CadData(i, 10) = 4 Then
-                                        KabeSiyoDBichi(j, 3) = liy
+                                        KabeSiyoDBichi(j, 3) = ml.liy
                                     ElseIf CadData(i, 10) = 5 Or CadData(i, 10) = 6 Then
-                                        KabeSiyoDBichi(j, 3) = liw
+                                        KabeSiyoDBichi(j, 3) = ml.liw
                                     ElseIf CadData(i, 10) = 7 Then
-                                        KabeSiyoDBichi(j, 3) = liu
+                                        KabeSiyoDBichi(j, 3) = ml.liu
                                     ElseIf CadData(i, 10) = 8 Then
-                                        KabeSiyoDBichi(j, 3) = lis
+                                        KabeSiyoDBichi(j, 3) = ml.lis
                                     ElseIf CadData(i, 10) = 9 Or CadData(i, 10) = 10 Then
-                                        KabeSiyoDBichi(j, 3) = liq
+                                        KabeSiyoDBichi(j, 3) = ml.liq
                                     End If
 
                                 ElseIf Val(CadData(i, 9)) = 3 Then
                                     If CadData(i, 10) = 1 Or CadData(i, 10) = 2 Then
-                                        KabeSiyoDBichi(j, 3) = liy
+                                        KabeSiyoDBichi(j, 3) = ml.liy
                                     ElseIf CadData(i, 10) = 3 Then
-                                        KabeSiyoDBichi(j, 3) = liw
+                                        KabeSiyoDBichi(j, 3) = ml.liw
                                     ElseIf CadData(i, 10) = 4 Then
-                                        KabeSiyoDBichi(j, 3) = liu
+                                        KabeSiyoDBichi(j, 3) = ml.liu
                                     ElseIf CadData(i, 10) = 8 Then
-                                        KabeSiyoDBichi(j, 3) = lis
+                                        KabeSiyoDBichi(j, 3) = ml.lis
                                     ElseIf CadData(i, 10) = 9 Or CadData(i, 10) = 10 Then
-                                        KabeSiyoDBichi(j, 3) = liq
+                                        KabeSiyoDBichi(j, 3) = ml.liq
                                     ElseIf CadData(i, 10) = 12 Or CadData(i, 10) = 13 Then
-                                        KabeSiyoDBichi(j, 3) = lio
+                                        KabeSiyoDBichi(j, 3) = ml.lio
                                     ElseIf CadData(i, 10) = 14 Or CadData(i, 10) = 15 Then
-                                        KabeSiyoDBichi(j, 3) = lim
+                                        KabeSiyoDBichi(j, 3) = ml.lim
                                     End If
 
                                 ElseIf Val(CadData(i, 9)) = 3.5 Then
                                     If CadData(i, 10) = 5 Or CadData(i, 10) = 6 Then
-                                        KabeSiyoDBichi(j, 3) = liy
+                                        KabeSiyoDBichi(j, 3) = ml.liy
                                     ElseIf CadData(i, 10) = 7 Then
-                                        KabeSiyoDBichi(j, 3) = liw
+                                        KabeSiyoDBichi(j, 3) = ml.liw
                                     ElseIf CadData(i, 10) = 8 Then
-                                        KabeSiyoDBichi(j, 3) = liu
+                                        KabeSiyoDBichi(j, 3) = ml.liu
                                     ElseIf CadData(i, 10) = 9 Or CadData(i, 10) = 10 Then
-                                        KabeSiyoDBichi(j, 3) = lis
+                                        KabeSiyoDBichi(j, 3) = ml.lis
                                     ElseIf CadData(i, 10) = 12 Or CadData(i, 10) = 13 Then
-                                        KabeSiyoDBichi(j, 3) = liq
+                                        KabeSiyoDBichi(j, 3) = ml.liq
                                     ElseIf CadData(i, 10) = 14 Or CadData(i, 10) = 15 Then
-                                        KabeSiyoDBichi(j, 3) = lio
+                                        KabeSiyoDBichi(j, 3) = ml.lio
                                     ElseIf CadData(i, 10) = 16 Or CadData(i, 10) = 17 Then
-                                        KabeSiyoDBichi(j, 3) = lim
+                                        KabeSiyoDBichi(j, 3) = ml.lim
                                     ElseIf CadData(i, 10) = 4 Then
-                                        KabeSiyoDBichi(j, 3) = lik
+                                        KabeSiyoDBichi(j, 3) = ml.lik
                                     End If
 
                                 ElseIf Val(CadData(i, 9)) = 4 Then
                                     If CadData(i, 10) = 3 Then
-                                        KabeSiyoDBichi(j, 3) = liy
+                                        KabeSiyoDBichi(j, 3) = ml.liy
                                     ElseIf CadData(i, 10) = 4 Then
-                                        KabeSiyoDBichi(j, 3) = liw
+                                        KabeSiyoDBichi(j, 3) = ml.liw
                                     ElseIf CadData(i, 10) = 8 Then
-                                        KabeSiyoDBichi(j, 3) = liu
+                                        KabeSiyoDBichi(j, 3) = ml.liu
                                     ElseIf CadData(i, 10) = 9 Or CadData(i, 10) = 10 Then
-                                        KabeSiyoDBichi(j, 3) = lis
+                                        KabeSiyoDBichi(j, 3) = ml.lis
                                     ElseIf CadData(i, 10) = 11 Then
-                                        KabeSiyoDBichi(j, 3) = liq
+                                        KabeSiyoDBichi(j, 3) = ml.liq
                                     ElseIf CadData(i, 10) = 12 Or CadData(i, 10) = 13 Then
-                                        KabeSiyoDBichi(j, 3) = lio
+                                        KabeSiyoDBichi(j, 3) = ml.lio
                                     ElseIf CadData(i, 10) = 14 Or CadData(i, 10) = 15 Then
-                                        KabeSiyoDBichi(j, 3) = lim
+                                        KabeSiyoDBichi(j, 3) = ml.lim
                                     ElseIf CadData(i, 10) = 16 Or CadData(i, 10) = 17 Then
-                                        KabeSiyoDBichi(j, 3) = lik
+                                        KabeSiyoDBichi(j, 3) = ml.lik
                                     End If
 
                                 ElseIf Val(CadData(i, 9)) = 4.5 Then
                                     If CadData(i, 10) = 7 Then
-                                        KabeSiyoDBichi(j, 3) = liy
+                                        KabeSiyoDBichi(j, 3) = ml.liy
                                     ElseIf CadData(i, 10) = 8 Then
-                                        KabeSiyoDBichi(j, 3) = liw
+                                        KabeSiyoDBichi(j, 3) = ml.liw
                                     ElseIf CadData(i, 10) = 9 Or CadData(i, 10) = 10 Then
-                                        KabeSiyoDBichi(j, 3) = liu
+                                        KabeSiyoDBichi(j, 3) = ml.liu
                                     ElseIf CadData(i, 10) = 11 Then
-                                        KabeSiyoDBichi(j, 3) = lis
+                                        KabeSiyoDBichi(j, 3) = ml.lis
                                     ElseIf CadData(i, 10) = 12 Or CadData(i, 10) = 13 Then
-                                        KabeSiyoDBichi(j, 3) = liq
+                                        KabeSiyoDBichi(j, 3) = ml.liq
                                     End If
 
                                 ElseIf Val(CadData(i, 9)) = 5 Then
                                     If CadData(i, 10) = 3 Then
-                                        KabeSiyoDBichi(j, 3) = liy
+                                        KabeSiyoDBichi(j, 3) = ml.liy
                                     ElseIf CadData(i, 10) = 4 Then
-                                        KabeSiyoDBichi(j, 3) = liw
+                                        KabeSiyoDBichi(j, 3) = ml.liw
                                     ElseIf CadData(i, 10) = 8 Then
-                                        KabeSiyoDBichi(j, 3) = liu
+                                        KabeSiyoDBichi(j, 3) = ml.liu
                                     ElseIf CadData(i, 10) = 9 Or CadData(i, 10) = 10 Then
-                                        KabeSiyoDBichi(j, 3) = lis
+                                        KabeSiyoDBichi(j, 3) = ml.lis
                                     ElseIf CadData(i, 10) = 11 Then
-                                        KabeSiyoDBichi(j, 3) = liq
+                                        KabeSiyoDBichi(j, 3) = ml.liq
                                     ElseIf CadData(i, 10) = 12 Or CadData(i, 10) = 13 Then
-                                        KabeSiyoDBichi(j, 3) = lio
+                                        KabeSiyoDBichi(j, 3) = ml.lio
                                     ElseIf CadData(i, 10) = 14 Or CadData(i, 10) = 15 Then
-                                        KabeSiyoDBichi(j, 3) = lim
+                                        KabeSiyoDBichi(j, 3) = ml.lim
                                     ElseIf CadData(i, 10) = 18 Then
-                                        KabeSiyoDBichi(j, 3) = lik
+                                        KabeSiyoDBichi(j, 3) = ml.lik
                                     End If
                                 End If
                             End If
@@ -291,7 +291,7 @@ jkj:
             kariText = CadData(i, 10)
             ' Same condition as the exclusion above. One matching wall row is enough to draw the
             ' second table.
-            If CadData(i, 0) = 4 And kariText = kqp And Val(CadData(i, 15)) > 0 Then
+            If CadData(i, 0) = 4 And kariText = ml.kqp And Val(CadData(i, 15)) > 0 Then
                 wyouso = True
                 Exit For
             End If
@@ -313,8 +313,8 @@ jkj:
         canGraphic.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAliasGridFit
         ys = 20
 
-        kariText = lot
-        SetFont = New Font(FontName, 12, FontStyle.Bold)
+        kariText = ml.lot
+        SetFont = New Font(ml.FontName, 12, FontStyle.Bold)
         SP = canGraphic.MeasureString(kariText, SetFont, 1000, SFmt)
         ' Centers text on x 405, truncated to whole pixels. Example: a 180 px wide title starts at
         ' 405 - 90 = 315.
@@ -328,15 +328,15 @@ jkj:
         canGraphic.DrawLine(Pens.Black, 10, ys, 810, ys)
         ys = ys + 10
 
-        kariText = kmz
+        kariText = ml.kmz
         ' Back to 9 pt regular after the 12 pt title. Every header and row below reuses this font.
-        SetFont = New Font(FontName, 9, FontStyle.Regular)
+        SetFont = New Font(ml.FontName, 9, FontStyle.Regular)
         SP = canGraphic.MeasureString(kariText, SetFont, 1000, SFmt)
         xp = 60 - Int(SP.Width / 2)
         Yp = ys - Int(SP.Height / 2)
         canGraphic.DrawString(kariText, SetFont, Brushes.Black, xp, Yp)
 
-        kariText = lii
+        kariText = ml.lii
         SP = canGraphic.MeasureString(kariText, SetFont, 1000, SFmt)
         xp = 260 - Int(SP.Width / 2)
         Yp = ys - Int(SP.Height / 2)
@@ -346,14 +346,14 @@ jkj:
         ' The lou column exists only for Radio軸組工法. The frame code draws its 610 px divider under
         ' the same check.
         If maincad.Radio軸組工法.Checked = True Then
-            kariText = lou
+            kariText = ml.lou
             SP = canGraphic.MeasureString(kariText, SetFont, 1000, SFmt)
             xp = 660 - Int(SP.Width / 2)
             Yp = ys - Int(SP.Height / 2)
             canGraphic.DrawString(kariText, SetFont, Brushes.Black, xp, Yp)
         End If
 
-        kariText = lov
+        kariText = ml.lov
         SP = canGraphic.MeasureString(kariText, SetFont, 1000, SFmt)
         xp = 760 - Int(SP.Width / 2)
         Yp = ys - Int(SP.Height / 2)
@@ -425,10 +425,10 @@ nextloop:
             canGraphic.DrawLine(Pens.Black, 10, ys, 810, ys)
 
             ys = ys + 10
-            kariText = Format(KabeSiyoDB(pnx2, 0), kfa)
+            kariText = Format(KabeSiyoDB(pnx2, 0), ml.kfa)
 
             If maincad.Radio軸組工法.Checked = True Then
-                kariText = kariText & ｘ & KabeSiyoDBichi(pnx2, 3)
+                kariText = kariText & ml.ｘ & KabeSiyoDBichi(pnx2, 3)
             End If
 
             SP = canGraphic.MeasureString(kariText, SetFont, 1000, SFmt)
@@ -438,13 +438,13 @@ nextloop:
 
             kariText = ""
             If KabeSiyoDBichi(pnx2, 0) = 1 Then
-                kariText = low
+                kariText = ml.low
             End If
             If KabeSiyoDBichi(pnx2, 1) = 1 Then
-                kariText = kariText & lox
+                kariText = kariText & ml.lox
             End If
             If KabeSiyoDBichi(pnx2, 2) = 1 Then
-                kariText = kariText & loy
+                kariText = kariText & ml.loy
             End If
             SP = canGraphic.MeasureString(kariText, SetFont, 1000, SFmt)
             ' Position text is left-aligned at x 740 rather than centered, so the joined low, lox
@@ -524,8 +524,8 @@ Loopbbbb:
         If wyouso = False Then GoTo Loopend
 
         ys = ys + 20
-        kariText = loz
-        SetFont = New Font(FontName, 12, FontStyle.Bold)
+        kariText = ml.loz
+        SetFont = New Font(ml.FontName, 12, FontStyle.Bold)
         SP = canGraphic.MeasureString(kariText, SetFont, 1000, SFmt)
         xp = 405 - Int(SP.Width / 2)
         Yp = ys - Int(SP.Height / 2)
@@ -536,32 +536,32 @@ Loopbbbb:
         canGraphic.DrawLine(Pens.Black, 10, ys, 810, ys)
 
         ys = ys + 10
-        kariText = lpa
-        SetFont = New Font(FontName, 9, FontStyle.Regular)
+        kariText = ml.lpa
+        SetFont = New Font(ml.FontName, 9, FontStyle.Regular)
 
         SP = canGraphic.MeasureString(kariText, SetFont, 1000, SFmt)
         xp = 35 - SP.Width / 2
         Yp = ys - SP.Height / 2
         canGraphic.DrawString(kariText, SetFont, Brushes.Black, xp, Yp)
 
-        kariText = kmz
+        kariText = ml.kmz
         SP = canGraphic.MeasureString(kariText, SetFont, 1000, SFmt)
         xp = 110 - SP.Width / 2
         Yp = ys - SP.Height / 2
         canGraphic.DrawString(kariText, SetFont, Brushes.Black, xp, Yp)
 
-        kariText = lii
+        kariText = ml.lii
         SP = canGraphic.MeasureString(kariText, SetFont, 1000, SFmt)
         xp = 285 - SP.Width / 2
         Yp = ys - SP.Height / 2
         canGraphic.DrawString(kariText, SetFont, Brushes.Black, xp, Yp)
-        kariText = lou
+        kariText = ml.lou
         SP = canGraphic.MeasureString(kariText, SetFont, 1000, SFmt)
         xp = 660 - SP.Width / 2
         Yp = ys - SP.Height / 2
         canGraphic.DrawString(kariText, SetFont, Brushes.Black, xp, Yp)
 
-        kariText = lov
+        kariText = ml.lov
         SP = canGraphic.MeasureString(kariText, SetFont, 1000, SFmt)
         xp = 760 - Int(SP.Width / 2)
         Yp = ys - Int(SP.Height / 2)
@@ -577,66 +577,66 @@ Loopbbbb:
             ys = ys + 10
 
             If n = 0 Then
-                kariText = lpb
+                kariText = ml.lpb
             End If
             If n = 1 Then
 
-                kariText = lpc
+                kariText = ml.lpc
             End If
             If n = 2 Then
 
-                kariText = lpd
+                kariText = ml.lpd
             End If
             If n = 3 Then
-                kariText = lpe
+                kariText = ml.lpe
             End If
             If n = 4 Then
-                kariText = lpf
+                kariText = ml.lpf
             End If
             If n = 5 Then
-                kariText = lpg
+                kariText = ml.lpg
             End If
             If n = 6 Then
-                kariText = lph
+                kariText = ml.lph
             End If
             If n = 7 Then
-                kariText = lpi
+                kariText = ml.lpi
             End If
             If n = 8 Then
-                kariText = lpj
+                kariText = ml.lpj
             End If
             If n = 9 Then
-                kariText = lpk
+                kariText = ml.lpk
             End If
             If n = 10 Then
-                kariText = lpl
+                kariText = ml.lpl
             End If
             If n = 11 Then
-                kariText = lpm
+                kariText = ml.lpm
             End If
             If n = 12 Then
-                kariText = lpn
+                kariText = ml.lpn
             End If
             If n = 13 Then
-                kariText = lpo
+                kariText = ml.lpo
             End If
             If n = 14 Then
-                kariText = lpp
+                kariText = ml.lpp
             End If
             If n = 15 Then
-                kariText = lpq
+                kariText = ml.lpq
             End If
             If n = 16 Then
-                kariText = lpr
+                kariText = ml.lpr
             End If
             If n = 17 Then
-                kariText = lps
+                kariText = ml.lps
             End If
             If n = 18 Then
-                kariText = lpt
+                kariText = ml.lpt
             End If
             If n = 19 Then
-                kariText = lpu
+                kariText = ml.lpu
             End If
 
             SP = canGraphic.MeasureString(kariText, SetFont, 1000, SFmt)
@@ -667,13 +667,13 @@ Loopbbbb:
                 Next j
                 kariText = ""
                 If TF(0) = 1 Then
-                    kariText = low
+                    kariText = ml.low
                 End If
                 If TF(1) = 1 Then
-                    kariText = kariText & lox
+                    kariText = kariText & ml.lox
                 End If
                 If TF(2) = 1 Then
-                    kariText = kariText & loy
+                    kariText = kariText & ml.loy
                 End If
                 SP = canGraphic.MeasureString(kariText, SetFont, 1000, SFmt)
                 xp = 740
@@ -683,7 +683,7 @@ Loopbbbb:
             End If
 
             If KabeYoso(n, 6) > 0 Then
-                kariText = Format(KabeYoso(n, 6), kfa)
+                kariText = Format(KabeYoso(n, 6), ml.kfa)
             Else
                 kariText = ""
             End If
@@ -703,16 +703,16 @@ Loopbbbb:
             If KabeYoso(n, 9) = 1 Then
                 If KabeYoso(n, 3) > 0 Then
                     If KabeYoso(n, 10) > 0 Then
-                        kariText = Format(KabeYoso(n, 3), kfa) & lpv & Format(KabeYoso(n, 10), kfa) & lpw
+                        kariText = Format(KabeYoso(n, 3), ml.kfa) & ml.lpv & Format(KabeYoso(n, 10), ml.kfa) & ml.lpw
                     Else
-                        kariText = Format(KabeYoso(n, 3), kfa)
+                        kariText = Format(KabeYoso(n, 3), ml.kfa)
                     End If
                 Else
                     kariText = ""
                 End If
             Else
                 If KabeYoso(n, 3) > 0 Then
-                    kariText = Format(KabeYoso(n, 3), kfa)
+                    kariText = Format(KabeYoso(n, 3), ml.kfa)
                 Else
                     kariText = ""
                 End If
@@ -733,16 +733,16 @@ Loopbbbb:
             If KabeYoso(n, 9) = 1 Then
                 If KabeYoso(n, 4) > 0 Then
                     If KabeYoso(n, 11) > 0 Then
-                        kariText = Format(KabeYoso(n, 4), kfa) & lpv & Format(KabeYoso(n, 11), kfa) & lpw
+                        kariText = Format(KabeYoso(n, 4), ml.kfa) & ml.lpv & Format(KabeYoso(n, 11), ml.kfa) & ml.lpw
                     Else
-                        kariText = Format(KabeYoso(n, 4), kfa)
+                        kariText = Format(KabeYoso(n, 4), ml.kfa)
                     End If
                 Else
                     kariText = ""
                 End If
             Else
                 If KabeYoso(n, 4) > 0 Then
-                    kariText = Format(KabeYoso(n, 4), kfa)
+                    kariText = Format(KabeYoso(n, 4), ml.kfa)
                 Else
                     kariText = ""
                 End If
@@ -757,15 +757,15 @@ Loopbbbb:
             ' exceeds 5. lpy when N is set without H and column 8 exceeds 5. The J flag does not
             ' change which text is chosen.
             If KabeYoso(n, 9) = 1 Then
-                kariText = lpx
+                kariText = ml.lpx
             ElseIf TokusyuKabeHkeisanChk And TokusyuKabeJkeisanChk And TokusyuKabeNkeisanChk And KabeYoso(n, 8) > 5 Then
-                kariText = lpx
+                kariText = ml.lpx
             ElseIf TokusyuKabeHkeisanChk And TokusyuKabeNkeisanChk And KabeYoso(n, 8) > 5 Then
-                kariText = lpx
+                kariText = ml.lpx
             ElseIf TokusyuKabeJkeisanChk And TokusyuKabeNkeisanChk And KabeYoso(n, 8) > 5 Then
-                kariText = lpy
+                kariText = ml.lpy
             ElseIf TokusyuKabeNkeisanChk And KabeYoso(n, 8) > 5 Then
-                kariText = lpy
+                kariText = ml.lpy
             Else
                 ' Both paths must add exactly 14 to ys before Zoku, so the third element line sits
                 ' at the same height whether or not a note is drawn. One element row is 10 + 10 +
@@ -780,20 +780,20 @@ Loopbbbb:
 
             ys = ys + 14
             If TokusyuKabeHkeisanChk And TokusyuKabeJkeisanChk And TokusyuKabeNkeisanChk And KabeYoso(n, 8) > 5 Then
-                kariText = Format(KabeYoso(n, 8), kfa)
+                kariText = Format(KabeYoso(n, 8), ml.kfa)
             ElseIf TokusyuKabeHkeisanChk And TokusyuKabeNkeisanChk And KabeYoso(n, 8) > 5 Then
-                kariText = Format(KabeYoso(n, 8), kfa)
+                kariText = Format(KabeYoso(n, 8), ml.kfa)
             ElseIf TokusyuKabeJkeisanChk And TokusyuKabeNkeisanChk And KabeYoso(n, 8) > 5 Then
-                kariText = Format(KabeYoso(n, 8), kfa)
+                kariText = Format(KabeYoso(n, 8), ml.kfa)
             ElseIf TokusyuKabeNkeisanChk And KabeYoso(n, 8) > 5 Then
-                kariText = Format(KabeYoso(n, 8), kfa)
+                kariText = Format(KabeYoso(n, 8), ml.kfa)
             Else
                 kariText = ""
             End If
             ' Column 13 replaces the column 8 value whenever column 9 is 1, even when an N branch
             ' above has already matched.
             If KabeYoso(n, 9) = 1 Then
-                kariText = Format(Val(KabeYoso(n, 13)), kfa)
+                kariText = Format(Val(KabeYoso(n, 13)), ml.kfa)
             End If
 
             SP = canGraphic.MeasureString(kariText, SetFont, 1000, SFmt)
@@ -810,16 +810,16 @@ Zoku:
             If KabeYoso(n, 9) = 1 Then
                 If KabeYoso(n, 5) > 0 Then
                     If KabeYoso(n, 12) > 0 Then
-                        kariText = Format(KabeYoso(n, 5), kfa) & lpv & Format(KabeYoso(n, 12), kfa) & lpw
+                        kariText = Format(KabeYoso(n, 5), ml.kfa) & ml.lpv & Format(KabeYoso(n, 12), ml.kfa) & ml.lpw
                     Else
-                        kariText = Format(KabeYoso(n, 5), kfa)
+                        kariText = Format(KabeYoso(n, 5), ml.kfa)
                     End If
                 Else
                     kariText = ""
                 End If
             Else
                 If KabeYoso(n, 5) > 0 Then
-                    kariText = Format(KabeYoso(n, 5), kfa)
+                    kariText = Format(KabeYoso(n, 5), ml.kfa)
                 Else
                     kariText = ""
                 End If
@@ -833,7 +833,7 @@ Zoku:
             ' lpz goes on the element's third line, centered on x 760, only when column 6 exceeds
             ' 5 and column 14 is 1.
             If Val(KabeYoso(n, 6)) > 5 And KabeYoso(n, 14) = 1 Then
-                kariText = lpz
+                kariText = ml.lpz
                 SP = canGraphic.MeasureString(kariText, SetFont, 1000, SFmt)
                 xp = 380 * 2 - Int(SP.Width / 2)
                 Yp = ys - Int(SP.Height / 2)

@@ -381,10 +381,10 @@ Label_nanamenashi:
                    SinData(j, 1) <= ((Val(ListBox1.Items(i).ToString) - 500000) / 10) + SakuzuGosa Then
                     ' If several X-direction grid lines fall within tolerance, the last one in
                     ' SinData supplies the label.
-                    SetugoKekka1(i + 2, 1) = kjh() & SinData(j, 9)
-                    SetugoKekka2(i + 2, 1) = kjh() & SinData(j, 9)
-                    Hyo3Kekka1(i + 2, 1) = kjh() & SinData(j, 9)
-                    Hyo3Kekka2(i + 2, 1) = kjh() & SinData(j, 9)
+                    SetugoKekka1(i + 2, 1) = ml.kjh() & SinData(j, 9)
+                    SetugoKekka2(i + 2, 1) = ml.kjh() & SinData(j, 9)
+                    Hyo3Kekka1(i + 2, 1) = ml.kjh() & SinData(j, 9)
+                    Hyo3Kekka2(i + 2, 1) = ml.kjh() & SinData(j, 9)
                 End If
             Next j
         Next i
@@ -415,10 +415,10 @@ Label_nanamenashi:
                 If SinData(j, 0) = 2 And _
                    SinData(j, 2) >= ((Val(ListBox2.Items(ListBox2.Items.Count - 1 - i).ToString) - 500000) / 10) - SakuzuGosa And _
                    SinData(j, 2) <= ((Val(ListBox2.Items(ListBox2.Items.Count - 1 - i).ToString) - 500000) / 10) + SakuzuGosa Then
-                    SetugoKekka1(1, i + 2) = kji() & SinData(j, 9)
-                    SetugoKekka2(1, i + 2) = kji() & SinData(j, 9)
-                    Hyo3Kekka1(1, i + 2) = kji() & SinData(j, 9)
-                    Hyo3Kekka2(1, i + 2) = kji() & SinData(j, 9)
+                    SetugoKekka1(1, i + 2) = ml.kji() & SinData(j, 9)
+                    SetugoKekka2(1, i + 2) = ml.kji() & SinData(j, 9)
+                    Hyo3Kekka1(1, i + 2) = ml.kji() & SinData(j, 9)
+                    Hyo3Kekka2(1, i + 2) = ml.kji() & SinData(j, 9)
                 End If
             Next j
         Next i
@@ -465,7 +465,7 @@ Label_nanamenashi:
                 GoTo Label_ChkNextToshiHasira
 Label_ChkEcelSumiY:
                 ' A later type-8 entry at the same intersection overwrites the earlier value.
-                ToshiHasira(hanniX, hanniY) = lnv()
+                ToshiHasira(hanniX, hanniY) = ml.lnv()
             End If
 Label_ChkNextToshiHasira:
         Next i
@@ -497,9 +497,9 @@ Label_ChkEcelSumiYY:
                 ' CadData(i,8) picks set 1 or set 2. Any other value finds its cell but records
                 ' nothing.
                 If CadData(i, 8) = 1 Then
-                    SumiHashira1(hanniX, hanniY) = lnv()
+                    SumiHashira1(hanniX, hanniY) = ml.lnv()
                 ElseIf CadData(i, 8) = 2 Then
-                    SumiHashira2(hanniX, hanniY) = lnv()
+                    SumiHashira2(hanniX, hanniY) = ml.lnv()
                 End If
             End If
 Label_ChkNextToshiHasiraYY:

@@ -50,28 +50,28 @@ Partial Public Class keisan_kekka
                     ' Each set flag opens its own modal box, so several warnings can appear one
                     ' after another. This list is repeated in the performance branch, and both
                     ' copies must be kept in step.
-                    If ma.mh.JunTairyokukabe1XChk = True Then MessageBox.Show(p52 & gkj15, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    If ma.mh.JunTairyokukabe2XChk = True Then MessageBox.Show(p52 & gkj16, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    If ma.mh.JunTairyokukabe1YChk = True Then MessageBox.Show(p52 & gkj17, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    If ma.mh.JunTairyokukabe2YChk = True Then MessageBox.Show(p52 & gkj18, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    If ma.mh.JunTairyokukabe1NChk = True Then MessageBox.Show(p52 & gkj19, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    If ma.mh.JunTairyokukabe2NChk = True Then MessageBox.Show(p52 & gkj20, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    If ma.mh.JunTairyokukabe1XChk = True Then MessageBox.Show(ml.p52 & ml.gkj15, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    If ma.mh.JunTairyokukabe2XChk = True Then MessageBox.Show(ml.p52 & ml.gkj16, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    If ma.mh.JunTairyokukabe1YChk = True Then MessageBox.Show(ml.p52 & ml.gkj17, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    If ma.mh.JunTairyokukabe2YChk = True Then MessageBox.Show(ml.p52 & ml.gkj18, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    If ma.mh.JunTairyokukabe1NChk = True Then MessageBox.Show(ml.p52 & ml.gkj19, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    If ma.mh.JunTairyokukabe2NChk = True Then MessageBox.Show(ml.p52 & ml.gkj20, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
-                    If ma.mh.KosiTarekabe1XChk = True Then MessageBox.Show(p52 & gkj33, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    If ma.mh.KosiTarekabe2XChk = True Then MessageBox.Show(p52 & gkj34, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    If ma.mh.KosiTarekabe1YChk = True Then MessageBox.Show(p52 & gkj35, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    If ma.mh.KosiTarekabe2YChk = True Then MessageBox.Show(p52 & gkj36, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    If ma.mh.KosiTarekabe1NChk = True Then MessageBox.Show(p52 & gkj37, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    If ma.mh.KosiTarekabe2NChk = True Then MessageBox.Show(p52 & gkj38, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    If ma.mh.KosiTarekabe1XChk = True Then MessageBox.Show(ml.p52 & ml.gkj33, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    If ma.mh.KosiTarekabe2XChk = True Then MessageBox.Show(ml.p52 & ml.gkj34, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    If ma.mh.KosiTarekabe1YChk = True Then MessageBox.Show(ml.p52 & ml.gkj35, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    If ma.mh.KosiTarekabe2YChk = True Then MessageBox.Show(ml.p52 & ml.gkj36, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    If ma.mh.KosiTarekabe1NChk = True Then MessageBox.Show(ml.p52 & ml.gkj37, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    If ma.mh.KosiTarekabe2NChk = True Then MessageBox.Show(ml.p52 & ml.gkj38, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
                     ' Series 1 flags use p繰り返す and series 2 flags use p繰り返さない, with no suffix
                     ' appended.
-                    If ma.mh.KoTaRen1XChk = True Then MessageBox.Show(p繰り返す, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    If ma.mh.KoTaRen2XChk = True Then MessageBox.Show(p繰り返さない, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    If ma.mh.KoTaRen1YChk = True Then MessageBox.Show(p繰り返す, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    If ma.mh.KoTaRen2YChk = True Then MessageBox.Show(p繰り返さない, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    If ma.mh.KoTaRen1NChk = True Then MessageBox.Show(p繰り返す, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    If ma.mh.KoTaRen2NChk = True Then MessageBox.Show(p繰り返さない, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    If ma.mh.KoTaRen1XChk = True Then MessageBox.Show(ml.p繰り返す, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    If ma.mh.KoTaRen2XChk = True Then MessageBox.Show(ml.p繰り返さない, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    If ma.mh.KoTaRen1YChk = True Then MessageBox.Show(ml.p繰り返す, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    If ma.mh.KoTaRen2YChk = True Then MessageBox.Show(ml.p繰り返さない, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    If ma.mh.KoTaRen1NChk = True Then MessageBox.Show(ml.p繰り返す, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    If ma.mh.KoTaRen2NChk = True Then MessageBox.Show(ml.p繰り返さない, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
 
             Case 2
@@ -95,26 +95,26 @@ Partial Public Class keisan_kekka
                     Me.Label13.Text = gkj.ja3
                     Me.Label8.Visible = True
                     Me.Label14.Visible = True
-                    If ma.mh.JunTairyokukabe1XChk = True Then MessageBox.Show(p52 & gkj15, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    If ma.mh.JunTairyokukabe2XChk = True Then MessageBox.Show(p52 & gkj16, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    If ma.mh.JunTairyokukabe1YChk = True Then MessageBox.Show(p52 & gkj17, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    If ma.mh.JunTairyokukabe2YChk = True Then MessageBox.Show(p52 & gkj18, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    If ma.mh.JunTairyokukabe1NChk = True Then MessageBox.Show(p52 & gkj19, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    If ma.mh.JunTairyokukabe2NChk = True Then MessageBox.Show(p52 & gkj20, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    If ma.mh.JunTairyokukabe1XChk = True Then MessageBox.Show(ml.p52 & ml.gkj15, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    If ma.mh.JunTairyokukabe2XChk = True Then MessageBox.Show(ml.p52 & ml.gkj16, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    If ma.mh.JunTairyokukabe1YChk = True Then MessageBox.Show(ml.p52 & ml.gkj17, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    If ma.mh.JunTairyokukabe2YChk = True Then MessageBox.Show(ml.p52 & ml.gkj18, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    If ma.mh.JunTairyokukabe1NChk = True Then MessageBox.Show(ml.p52 & ml.gkj19, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    If ma.mh.JunTairyokukabe2NChk = True Then MessageBox.Show(ml.p52 & ml.gkj20, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
-                    If ma.mh.KosiTarekabe1XChk = True Then MessageBox.Show(p52 & gkj33, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    If ma.mh.KosiTarekabe2XChk = True Then MessageBox.Show(p52 & gkj34, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    If ma.mh.KosiTarekabe1YChk = True Then MessageBox.Show(p52 & gkj35, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    If ma.mh.KosiTarekabe2YChk = True Then MessageBox.Show(p52 & gkj36, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    If ma.mh.KosiTarekabe1NChk = True Then MessageBox.Show(p52 & gkj37, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    If ma.mh.KosiTarekabe2NChk = True Then MessageBox.Show(p52 & gkj38, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    If ma.mh.KosiTarekabe1XChk = True Then MessageBox.Show(ml.p52 & ml.gkj33, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    If ma.mh.KosiTarekabe2XChk = True Then MessageBox.Show(ml.p52 & ml.gkj34, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    If ma.mh.KosiTarekabe1YChk = True Then MessageBox.Show(ml.p52 & ml.gkj35, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    If ma.mh.KosiTarekabe2YChk = True Then MessageBox.Show(ml.p52 & ml.gkj36, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    If ma.mh.KosiTarekabe1NChk = True Then MessageBox.Show(ml.p52 & ml.gkj37, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    If ma.mh.KosiTarekabe2NChk = True Then MessageBox.Show(ml.p52 & ml.gkj38, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
-                    If ma.mh.KoTaRen1XChk = True Then MessageBox.Show(p繰り返す, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    If ma.mh.KoTaRen2XChk = True Then MessageBox.Show(p繰り返さない, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    If ma.mh.KoTaRen1YChk = True Then MessageBox.Show(p繰り返す, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    If ma.mh.KoTaRen2YChk = True Then MessageBox.Show(p繰り返さない, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    If ma.mh.KoTaRen1NChk = True Then MessageBox.Show(p繰り返す, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    If ma.mh.KoTaRen2NChk = True Then MessageBox.Show(p繰り返さない, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    If ma.mh.KoTaRen1XChk = True Then MessageBox.Show(ml.p繰り返す, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    If ma.mh.KoTaRen2XChk = True Then MessageBox.Show(ml.p繰り返さない, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    If ma.mh.KoTaRen1YChk = True Then MessageBox.Show(ml.p繰り返す, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    If ma.mh.KoTaRen2YChk = True Then MessageBox.Show(ml.p繰り返さない, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    If ma.mh.KoTaRen1NChk = True Then MessageBox.Show(ml.p繰り返す, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    If ma.mh.KoTaRen2NChk = True Then MessageBox.Show(ml.p繰り返さない, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
         End Select
 

@@ -10,12 +10,12 @@ Partial Public Class keisan_kekka
         ' X and Y.
         Dim k() As String = New String(19) {}
         For Cnt1 = 0 To 5
-            k(Cnt1) = ΘЬ()
+            k(Cnt1) = ml.ΘЬ()
             k(Cnt1 + 6) = ""
         Next
-        k(16) = ΘЬ()
+        k(16) = ml.ΘЬ()
         k(17) = ""
-        k(18) = ΘЬ()
+        k(18) = ml.ΘЬ()
         k(19) = ""
 
         For i = 0 To Kaidate
@@ -24,43 +24,43 @@ Partial Public Class keisan_kekka
 
         ' cxn chooses which required amount the provided amount is compared with.
         If cxn = False Then
-            k(16) = lqj()
+            k(16) = ml.lqj()
             ' Starting at 10 means a ratio is reported only when it is below 10. Otherwise 10 is
             ' shown with no floor label.
             Dim Minimum As Object = 10
             Dim Minstr As Object = ""
             For j = 0 To Kaidate
-                If HituyoKabeRyoX(j + 1) > Seino_SumKabeRyoX(j + 1) Then k(16) = lqk()
+                If HituyoKabeRyoX(j + 1) > Seino_SumKabeRyoX(j + 1) Then k(16) = ml.lqk()
                 ' Truncates to two decimals. For example, provided 23.456 and required 20 give
                 ' 2345.6/20 = 117.28, which becomes 1.17.
                 Dim Kakuritu As Object = Fix(Seino_SumKabeRyoX(j + 1) * 100 / HituyoKabeRyoX(j + 1)) / 100
                 If Minimum > Kakuritu Then
                     Minimum = Kakuritu
                     ' Only floors 0 to 2 get a label.
-                    If j = 0 Then Minstr = ΘЭ()
-                    If j = 1 Then Minstr = ΘЮ()
-                    If j = 2 Then Minstr = ΘЯ()
+                    If j = 0 Then Minstr = ml.ΘЭ()
+                    If j = 1 Then Minstr = ml.ΘЮ()
+                    If j = 2 Then Minstr = ml.ΘЯ()
                 End If
             Next
-            k(17) = Format(Minimum, kfa()) & Minstr
+            k(17) = Format(Minimum, ml.kfa()) & Minstr
         Else
-            k(16) = lqj()
+            k(16) = ml.lqj()
             Dim Minimum As Object = 10
             Dim Minstr As Object = ""
             For j = 0 To Kaidate
-                If Seino_HituyoKabeRyoX(j + 1) > Seino_SumKabeRyoX(j + 1) Then k(16) = lqk()
+                If Seino_HituyoKabeRyoX(j + 1) > Seino_SumKabeRyoX(j + 1) Then k(16) = ml.lqk()
                 Dim Kakuritu As Object = Fix(Seino_SumKabeRyoX(j + 1) * 100 / Seino_HituyoKabeRyoX(j + 1)) / 100
                 If Minimum > Kakuritu Then
                     Minimum = Kakuritu
-                    If j = 0 Then Minstr = ΘЭ()
-                    If j = 1 Then Minstr = ΘЮ()
-                    If j = 2 Then Minstr = ΘЯ()
+                    If j = 0 Then Minstr = ml.ΘЭ()
+                    If j = 1 Then Minstr = ml.ΘЮ()
+                    If j = 2 Then Minstr = ml.ΘЯ()
                 End If
             Next
-            k(17) = Format(Minimum, kfa()) & Minstr
+            k(17) = Format(Minimum, ml.kfa()) & Minstr
         End If
 
-        k(0) = lqj()
+        k(0) = ml.lqj()
         ' Starting at -1 makes this track the largest ratio, which is the worst eccentricity.
         Dim Minimum0002 As Object = -1
         Dim Minstr0002 As Object = ""
@@ -71,22 +71,22 @@ Partial Public Class keisan_kekka
             Dim Fcrd As Single = Fix(SumKabeKryoriX(i + 1) / Seino_SumKabeRyo50upX(i + 1)) / 1000
             ' The value is passed to the Math method named by Ґ() through late binding, and the
             ' result is truncated to three decimals.
-            Fcrd = Fix(NewLateBinding.LateGet(Nothing, GetType(Math), Ґ(), New Object() {JusinY(i + 1) / 1000 - Fcrd}, Nothing, Nothing, Nothing) * 1000) / 1000
+            Fcrd = Fix(NewLateBinding.LateGet(Nothing, GetType(Math), ml.Ґ(), New Object() {JusinY(i + 1) / 1000 - Fcrd}, Nothing, Nothing, Nothing) * 1000) / 1000
             ' Rounds up to two decimals unless the excess is under 0.001. For example, 0.1234
             ' gives 13.24, so 0.13, while 0.1201 gives 12.91, so 0.12.
             Dim Inyu As Single = Fix(Fcrd / Hpi * 100 + 0.9) / 100
             ' A ratio equal to the limit passes.
-            If Inyu > KyoyoHensinRitu Then k(0) = lqk()
+            If Inyu > KyoyoHensinRitu Then k(0) = ml.lqk()
             If Minimum0002 < Inyu Then
                 Minimum0002 = Inyu
-                If i = 0 Then Minstr0002 = ΘЭ()
-                If i = 1 Then Minstr0002 = ΘЮ()
-                If i = 2 Then Minstr0002 = ΘЯ()
+                If i = 0 Then Minstr0002 = ml.ΘЭ()
+                If i = 1 Then Minstr0002 = ml.ΘЮ()
+                If i = 2 Then Minstr0002 = ml.ΘЯ()
             End If
         Next
-        k(6) = Format(Minimum0002, kfa()) & Minstr0002
+        k(6) = Format(Minimum0002, ml.kfa()) & Minstr0002
 
-        k(2) = lqj()
+        k(2) = ml.lqj()
         For i = 0 To Kaidate
             ' The ratio is always the smaller side over the larger side, so it never exceeds 1. It
             ' is 0 when the larger side is 0 or less. Results for X go to column 1 of
@@ -106,66 +106,66 @@ Partial Public Class keisan_kekka
             End If
             ' A ratio below 0.5 fails only if at least one side is below 1.
             If JusokuKabeRitu(i + 1, 1) < 0.5 And (JusokuRituX(i + 1, 0) < 1 Or JusokuRituX(i + 1, 1) < 1) Then
-                k(2) = lqk()
+                k(2) = ml.lqk()
                 ' Floor 0 overwrites the slot and later floors append, so the slot lists every
                 ' failing floor.
-                If i = 0 Then k(8) = Θд()
-                If i = 1 Then k(8) += Θе()
-                If i = 2 Then k(8) += Θж()
+                If i = 0 Then k(8) = ml.Θд()
+                If i = 1 Then k(8) += ml.Θе()
+                If i = 2 Then k(8) += ml.Θж()
             End If
         Next
         If cxn = False Then
-            k(18) = lqj()
+            k(18) = ml.lqj()
             Dim Minimum As Object = 10
             Dim Minstr As Object = ""
             For j = 0 To Kaidate
-                If HituyoKabeRyoY(j + 1) > Seino_SumKabeRyoY(j + 1) Then k(18) = lqk()
+                If HituyoKabeRyoY(j + 1) > Seino_SumKabeRyoY(j + 1) Then k(18) = ml.lqk()
                 Dim Kakuritu As Object = Fix(Seino_SumKabeRyoY(j + 1) * 100 / HituyoKabeRyoY(j + 1)) / 100
                 If Minimum > Kakuritu Then
                     Minimum = Kakuritu
-                    If j = 0 Then Minstr = ΘЭ()
-                    If j = 1 Then Minstr = ΘЮ()
-                    If j = 2 Then Minstr = ΘЯ()
+                    If j = 0 Then Minstr = ml.ΘЭ()
+                    If j = 1 Then Minstr = ml.ΘЮ()
+                    If j = 2 Then Minstr = ml.ΘЯ()
                 End If
             Next
-            k(19) = Format(Minimum, kfa()) & Minstr
+            k(19) = Format(Minimum, ml.kfa()) & Minstr
         Else
-            k(18) = lqj()
+            k(18) = ml.lqj()
             Dim Minimum As Object = 10
             Dim Minstr As Object = ""
             For j = 0 To Kaidate
-                If Seino_HituyoKabeRyoY(j + 1) > Seino_SumKabeRyoY(j + 1) Then k(18) = lqk()
+                If Seino_HituyoKabeRyoY(j + 1) > Seino_SumKabeRyoY(j + 1) Then k(18) = ml.lqk()
                 Dim Kakuritu As Object = Fix(Seino_SumKabeRyoY(j + 1) * 100 / Seino_HituyoKabeRyoY(j + 1)) / 100
                 If Minimum > Kakuritu Then
                     Minimum = Kakuritu
-                    If j = 0 Then Minstr = ΘЭ()
-                    If j = 1 Then Minstr = ΘЮ()
-                    If j = 2 Then Minstr = ΘЯ()
+                    If j = 0 Then Minstr = ml.ΘЭ()
+                    If j = 1 Then Minstr = ml.ΘЮ()
+                    If j = 2 Then Minstr = ml.ΘЯ()
                 End If
             Next
-            k(19) = Format(Minimum, kfa()) & Minstr
+            k(19) = Format(Minimum, ml.kfa()) & Minstr
         End If
 
-        k(1) = lqj()
+        k(1) = ml.lqj()
         Dim Minimum0102 As Object = -1
         Dim Minstr0102 As Object = ""
         For i = 0 To Kaidate
             Dim Enou As Single = (SumKabeNejiriX(i + 1) + SumKabeNejiriY(i + 1)) / 1000000
             Dim Hpi As Single = Fix(Math.Sqrt(Enou / Seino_SumKabeRyo50upY(i + 1)) * 1000) / 1000
             Dim Fcrd As Single = Fix(SumKabeKryoriY(i + 1) / Seino_SumKabeRyo50upY(i + 1)) / 1000
-            Fcrd = Fix(NewLateBinding.LateGet(Nothing, GetType(Math), Ґ(), New Object() {JusinX(i + 1) / 1000 - Fcrd}, Nothing, Nothing, Nothing) * 1000) / 1000
+            Fcrd = Fix(NewLateBinding.LateGet(Nothing, GetType(Math), ml.Ґ(), New Object() {JusinX(i + 1) / 1000 - Fcrd}, Nothing, Nothing, Nothing) * 1000) / 1000
             Dim Inyu As Single = Fix(Fcrd / Hpi * 100 + 0.9) / 100
-            If Inyu > KyoyoHensinRitu Then k(1) = lqk()
+            If Inyu > KyoyoHensinRitu Then k(1) = ml.lqk()
             If Minimum0102 < Inyu Then
                 Minimum0102 = Inyu
-                If i = 0 Then Minstr0102 = ΘЭ()
-                If i = 1 Then Minstr0102 = ΘЮ()
-                If i = 2 Then Minstr0102 = ΘЯ()
+                If i = 0 Then Minstr0102 = ml.ΘЭ()
+                If i = 1 Then Minstr0102 = ml.ΘЮ()
+                If i = 2 Then Minstr0102 = ml.ΘЯ()
             End If
         Next
-        k(7) = Format(Minimum0102, kfa()) & Minstr0102
+        k(7) = Format(Minimum0102, ml.kfa()) & Minstr0102
 
-        k(3) = lqj()
+        k(3) = ml.lqj()
         For i = 0 To Kaidate
             ' Results for Y go to column 0.
             If JusokuRituY(i + 1, 0) <= JusokuRituY(i + 1, 1) Then
@@ -182,30 +182,30 @@ Partial Public Class keisan_kekka
                 End If
             End If
             If JusokuKabeRitu(i + 1, 0) < 0.5 And (JusokuRituY(i + 1, 0) < 1 Or JusokuRituY(i + 1, 1) < 1) Then
-                k(3) = lqk()
-                If i = 0 Then k(9) = Θд()
-                If i = 1 Then k(9) += Θе()
-                If i = 2 Then k(9) += Θж()
+                k(3) = ml.lqk()
+                If i = 0 Then k(9) = ml.Θд()
+                If i = 1 Then k(9) += ml.Θе()
+                If i = 2 Then k(9) += ml.Θж()
             End If
         Next
 
 Hyoji:
         ListView3.Items.Clear()
         ListView3.Items.Add("")
-        ListView3.Items(0).SubItems.Add(Θа())
-        ListView3.Items(0).SubItems.Add(k(16) & Θб() & k(17))
-        ListView3.Items(0).SubItems.Add(k(18) & Θб() & k(19))
+        ListView3.Items(0).SubItems.Add(ml.Θа())
+        ListView3.Items(0).SubItems.Add(k(16) & ml.Θб() & k(17))
+        ListView3.Items(0).SubItems.Add(k(18) & ml.Θб() & k(19))
         ' The eccentricity and balance rows are hidden when cxn is set, although their values are
         ' still computed.
         If cxn = False Then
             ListView3.Items.Add("")
-            ListView3.Items(1).SubItems.Add(Θв() & Format(KyoyoHensinRitu, kfa()) & Θг())
-            ListView3.Items(1).SubItems.Add(k(0) & Θб() & k(6))
-            ListView3.Items(1).SubItems.Add(k(1) & Θб() & k(7))
+            ListView3.Items(1).SubItems.Add(ml.Θв() & Format(KyoyoHensinRitu, ml.kfa()) & ml.Θг())
+            ListView3.Items(1).SubItems.Add(k(0) & ml.Θб() & k(6))
+            ListView3.Items(1).SubItems.Add(k(1) & ml.Θб() & k(7))
             ListView3.Items.Add("")
-            ListView3.Items(2).SubItems.Add(Θз())
-            ListView3.Items(2).SubItems.Add(k(2) & Θб() & k(8))
-            ListView3.Items(2).SubItems.Add(k(3) & Θб() & k(9))
+            ListView3.Items(2).SubItems.Add(ml.Θз())
+            ListView3.Items(2).SubItems.Add(k(2) & ml.Θб() & k(8))
+            ListView3.Items(2).SubItems.Add(k(3) & ml.Θб() & k(9))
         End If
 
         ' Only the eccentricity and balance verdicts are copied to cxp.
