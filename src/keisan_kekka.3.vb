@@ -4,6 +4,8 @@ Imports ma
 Partial Public Class keisan_kekka
     Inherits System.Windows.Forms.Form
 
+    Private kaidan As Integer, repdan As Integer, kakudan2 As Integer, csk As Integer
+
     ''' <summary>
     ''' This handles all three floor radio buttons. A property named by ml.kff is read from the
     ''' button that raised the event, and its value 1, 2 or 3 sets kai to 0, 1 or 2. The floor data
@@ -18,6 +20,7 @@ Partial Public Class keisan_kekka
         Dim gex(20) As String, cyusin As Integer, yi As Integer
 
         Dim fukasa As String = ""
+        Dim tmp As String
 
         i = 0
         cyusin = 0
@@ -293,10 +296,10 @@ Partial Public Class keisan_kekka
             Label斜準耐力15超.ForeColor = Color.Red
         End If
 
-        ' When Flag is False, the plain required amounts are used and the eccentricity rows are
-        ' shown. When Flag is True, the Seino amounts are used, ListView4 and ListView5 are left
+        ' When 性能表示 is False, the plain required amounts are used and the eccentricity rows are
+        ' shown. When 性能表示 is True, the Seino amounts are used, ListView4 and ListView5 are left
         ' empty, and the eccentricity labels are blanked.
-        If Flag = False Then
+        If 性能表示 = False Then
             ' csk is set to the 1-based floor number before call05 in both branches.
             csk = kai + 1
             call05()
@@ -981,8 +984,8 @@ Partial Public Class keisan_kekka
             End If
         End If
 
-        ' All pop-up warnings are skipped while kaidan2 is 1.
-        If kaidan2 <> 1 Then '2007/08/05追加
+        ' All pop-up warnings are skipped while 自動チェック判定 is 1.
+        If 自動チェック判定 <> 1 Then '2007/08/05追加
 
             ' Changing the radio selection raises CheckedChanged on the button being cleared and
             ' on the button being set, so one click runs this handler twice. kaidan goes back to 0

@@ -43,8 +43,8 @@ Partial Public Class keisan_kekka
                     Me.GroupBox9.Visible = True
                     Me.GroupBox10.Visible = True
                     Me.Label性能表示計算無.Visible = False
-                    Me.Label7.Text = gkj.ja1
-                    Me.Label13.Text = gkj.ja3
+                    Me.Label7.Text = ml.ja1
+                    Me.Label13.Text = ml.ja3
                     Me.Label8.Visible = True
                     Me.Label14.Visible = True
                     ' Each set flag opens its own modal box, so several warnings can appear one
@@ -91,8 +91,8 @@ Partial Public Class keisan_kekka
                     Me.GroupBox9.Visible = False
                     Me.GroupBox10.Visible = False
                     Me.Label性能表示計算無.Visible = True
-                    Me.Label7.Text = gkj.ja1
-                    Me.Label13.Text = gkj.ja3
+                    Me.Label7.Text = ml.ja1
+                    Me.Label13.Text = ml.ja3
                     Me.Label8.Visible = True
                     Me.Label14.Visible = True
                     If ma.mh.JunTairyokukabe1XChk = True Then MessageBox.Show(ml.p52 & ml.gkj15, "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)

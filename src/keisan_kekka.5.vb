@@ -22,8 +22,8 @@ Partial Public Class keisan_kekka
             If HituyoKabeRyoX(i + 1) = 0 Or HituyoKabeRyoY(i + 1) = 0 Then GoTo Hyoji
         Next
 
-        ' cxn chooses which required amount the provided amount is compared with.
-        If cxn = False Then
+        ' isAtype chooses which required amount the provided amount is compared with.
+        If isAtype = False Then
             k(16) = ml.lqj()
             ' Starting at 10 means a ratio is reported only when it is below 10. Otherwise 10 is
             ' shown with no floor label.
@@ -114,7 +114,7 @@ Partial Public Class keisan_kekka
                 If i = 2 Then k(8) += ml.Θж()
             End If
         Next
-        If cxn = False Then
+        If isAtype = False Then
             k(18) = ml.lqj()
             Dim Minimum As Object = 10
             Dim Minstr As Object = ""
@@ -195,9 +195,9 @@ Hyoji:
         ListView3.Items(0).SubItems.Add(ml.Θа())
         ListView3.Items(0).SubItems.Add(k(16) & ml.Θб() & k(17))
         ListView3.Items(0).SubItems.Add(k(18) & ml.Θб() & k(19))
-        ' The eccentricity and balance rows are hidden when cxn is set, although their values are
+        ' The eccentricity and balance rows are hidden when isAtype is set, although their values are
         ' still computed.
-        If cxn = False Then
+        If isAtype = False Then
             ListView3.Items.Add("")
             ListView3.Items(1).SubItems.Add(ml.Θв() & Format(KyoyoHensinRitu, ml.kfa()) & ml.Θг())
             ListView3.Items(1).SubItems.Add(k(0) & ml.Θб() & k(6))
@@ -208,11 +208,11 @@ Hyoji:
             ListView3.Items(2).SubItems.Add(k(3) & ml.Θб() & k(9))
         End If
 
-        ' Only the eccentricity and balance verdicts are copied to cxp.
-        cxp(0) = k(0)
-        cxp(1) = k(1)
-        cxp(2) = k(2)
-        cxp(3) = k(3)
+        ' Only the eccentricity and balance verdicts are copied to strKento.
+        strKento(0) = k(0)
+        strKento(1) = k(1)
+        strKento(2) = k(2)
+        strKento(3) = k(3)
 
     End Sub
 End Class

@@ -126,7 +126,7 @@ Partial Public Class keisan_kekka
             Label30.Text = Format(ma.mh.JusokuKabeRitu(cxm, 1), ma.ml.kfa) & ma.ml.ΘЩ
             ' The second label is filled only when the ratio is below 0.5; it depends on the first
             ' character and last two characters of the result set earlier.
-            If Right(ma.mh.JusokuKabeHantei(cxm, 1), 2) = ma.ml.lva() And Left(ma.mh.JusokuKabeHantei(cxm, 1), 1) = ma.ml.plm() Then
+            If Strings.Right(ma.mh.JusokuKabeHantei(cxm, 1), 2) = ma.ml.lva() And Strings.Left(ma.mh.JusokuKabeHantei(cxm, 1), 1) = ma.ml.plm() Then
                 Label31.ForeColor = Color.Blue
                 Label31.Text = ma.ml.ΘЪ
             Else
@@ -143,7 +143,7 @@ Partial Public Class keisan_kekka
         Else
             Label33.ForeColor = Color.Red
             Label33.Text = Format(ma.mh.JusokuKabeRitu(cxm, 0), ma.ml.kfa) & ma.ml.ΘЩ
-            If Right(ma.mh.JusokuKabeHantei(cxm, 0), 2) = ma.ml.lva() And Left(ma.mh.JusokuKabeHantei(cxm, 0), 1) = ma.ml.plm() Then
+            If Strings.Right(ma.mh.JusokuKabeHantei(cxm, 0), 2) = ma.ml.lva() And Strings.Left(ma.mh.JusokuKabeHantei(cxm, 0), 1) = ma.ml.plm() Then
                 Label34.ForeColor = Color.Blue
                 Label34.Text = ma.ml.ΘЪ
             Else
