@@ -25,6 +25,7 @@ Partial Public Class SetugoKekka
         Dim gycnt As Integer
         Dim sf As StringFormat
         Dim textArea As SizeF
+        Dim offsety As Single
 
 
         ' f1 starts at 9 pt, switches to 14 pt bold for the title only, and goes back to 9 pt for

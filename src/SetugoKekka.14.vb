@@ -31,10 +31,10 @@ Partial Public Class SetugoKekka
         '定形のFormatスタイル
         'PictureBox1の幅、高さの設定
         PictureBox1.Width = 654
-        ' jiy is the length of every horizontal rule. Lines run from x = 10 to 10 + 610 = 620,
+        ' vLastRange is the length of every horizontal rule. Lines run from x = 10 to 10 + 610 = 620,
         ' inside the 654-pixel box, and the right-most vertical edges of both tables are also at
         ' 620.
-        jiy = 610
+        vLastRange = 610
         ' The height is not set here and comes from the form. A box smaller than 10 pixels in
         ' either direction draws nothing and keeps its old image.
         If PictureBox1.Width < 10 Then
@@ -78,7 +78,7 @@ Partial Public Class SetugoKekka
         ' bottom of the second list.
         EP = 40
         DP = EP
-        g.DrawLine(Pens.Black, 10, EP, 10 + jiy, EP)
+        g.DrawLine(Pens.Black, 10, EP, 10 + vLastRange, EP)
 
         EP = EP + 14
 
@@ -249,7 +249,7 @@ Partial Public Class SetugoKekka
 
         ' Closes the four header rows, which are centred at y 54, 68, 82 and 96. This rule is at y
         ' = 110.
-        g.DrawLine(Pens.Black, 10, EP, 10 + jiy, EP)
+        g.DrawLine(Pens.Black, 10, EP, 10 + vLastRange, EP)
 
         If mh.KaiHyoji = 0 Then
             EP = EP + 14
@@ -415,7 +415,7 @@ Partial Public Class SetugoKekka
                 EP = EP + 14
             End If
 
-            g.DrawLine(Pens.Black, 10, EP, 10 + jiy, EP)
+            g.DrawLine(Pens.Black, 10, EP, 10 + vLastRange, EP)
 
             EP = EP + 14
             XTitleStr = ml.lvb
@@ -545,7 +545,7 @@ Partial Public Class SetugoKekka
             Else
                 EP = EP + 14
             End If
-            g.DrawLine(Pens.Black, 10, EP, 10 + jiy, EP)
+            g.DrawLine(Pens.Black, 10, EP, 10 + vLastRange, EP)
             ' These vertical lines run from DP (y = 40) to the bottom of the Y list, spanning the
             ' header and both lists. The edges are at 10, 44, and 108 to 620 in 64-pixel steps.
             g.DrawLine(Pens.Black, 10, DP, 10, EP)
@@ -687,7 +687,7 @@ Partial Public Class SetugoKekka
                 EP = EP + 14
             End If
 
-            g.DrawLine(Pens.Black, 10, EP, 10 + jiy, EP)
+            g.DrawLine(Pens.Black, 10, EP, 10 + vLastRange, EP)
 
             EP = EP + 14
             XTitleStr = ml.lvb
@@ -816,7 +816,7 @@ Partial Public Class SetugoKekka
             Else
                 EP = EP + 14
             End If
-            g.DrawLine(Pens.Black, 10, EP, 10 + jiy, EP)
+            g.DrawLine(Pens.Black, 10, EP, 10 + vLastRange, EP)
             g.DrawLine(Pens.Black, 10, DP, 10, EP)
 
             g.DrawLine(Pens.Black, 44, DP, 44, EP)
@@ -856,7 +856,7 @@ Partial Public Class SetugoKekka
         DP = EP
 
 
-        g.DrawLine(Pens.Black, 10, EP, 10 + jiy, EP)
+        g.DrawLine(Pens.Black, 10, EP, 10 + vLastRange, EP)
 
         EP = EP + 14
 
@@ -889,7 +889,7 @@ Partial Public Class SetugoKekka
 
 
         EP = EP + 14
-        g.DrawLine(Pens.Black, 10, EP, 10 + jiy, EP)
+        g.DrawLine(Pens.Black, 10, EP, 10 + vLastRange, EP)
         EP = EP + 14
 
         ' Entries 0–20 are cleared before HiutiSiyoBangoSantei runs, so any entry it does not set
@@ -1062,14 +1062,14 @@ Partial Public Class SetugoKekka
             ' Row separators fall halfway between row centres, at EP + k × 27 − 14 for k = 1 to
             ' 17.
             For intloop1 = 1 To 17
-                g.DrawLine(Pens.Black, 10, EP + intloop1 * 27 - 14, 10 + jiy, EP + intloop1 * 27 - 14)
+                g.DrawLine(Pens.Black, 10, EP + intloop1 * 27 - 14, 10 + vLastRange, EP + intloop1 * 27 - 14)
             Next intloop1
 
             ' The last row centre is at 17 × 27 = 459 below EP, and the bottom rule is half a row
             ' (14) further down.
             EP = EP + 14 + 459
 
-            g.DrawLine(Pens.Black, 10, EP, 10 + jiy, EP)
+            g.DrawLine(Pens.Black, 10, EP, 10 + vLastRange, EP)
 
 
             ' The vertical lines are at 10, 40, 74, 556 and 620. The description takes the single
@@ -1178,14 +1178,14 @@ Partial Public Class SetugoKekka
 
             ' Separators lie halfway between rows, at EP + k × 27 − 14 for k = 1 to 8.
             For intloop1 = 1 To 8
-                g.DrawLine(Pens.Black, 10, EP + intloop1 * 27 - 14, 10 + jiy, EP + intloop1 * 27 - 14)
+                g.DrawLine(Pens.Black, 10, EP + intloop1 * 27 - 14, 10 + vLastRange, EP + intloop1 * 27 - 14)
             Next intloop1
 
             ' The last row centre is at 8 × 27 = 216 below EP, and the bottom rule is half a row
             ' (14) further down.
             EP = EP + 14 + 216
 
-            g.DrawLine(Pens.Black, 10, EP, 10 + jiy, EP)
+            g.DrawLine(Pens.Black, 10, EP, 10 + vLastRange, EP)
 
             ' The vertical lines use the same x positions as the eighteen-row table, so both
             ' variants share the header drawn above.

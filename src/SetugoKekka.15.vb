@@ -2,8 +2,8 @@ Partial Public Class SetugoKekka
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Draws the check results into a new bitmap on PictureBox1: a five-line header, jjj item rows,
-    ''' then a legend for the three judgements. With jjj = 0 the loop is skipped and only the header
+    ''' Draws the check results into a new bitmap on PictureBox1: a five-line header, pctWheelDeltaDivision item rows,
+    ''' then a legend for the three judgements. With pctWheelDeltaDivision = 0 the loop is skipped and only the header
     ''' and legend are drawn.
     ''' </summary>
     Private Sub jjr()
@@ -24,14 +24,14 @@ Partial Public Class SetugoKekka
         myFont = New System.Drawing.Font(ma.ml.Ό, 9.0!, System.Drawing.FontStyle.Regular)
         myFmt = New StringFormat
 
-        ' Each item row takes 28 px. The last legend line lands at y = 320 + 28 * jjj, so this
+        ' Each item row takes 28 px. The last legend line lands at y = 320 + 28 * pctWheelDeltaDivision, so this
         ' height leaves 60 px below it. For example, 3 rows end at 404 in a 464 px image.
-        PictureBox1.Height = 380 + 14 * jjj * 2
+        PictureBox1.Height = 380 + 14 * pctWheelDeltaDivision * 2
         PictureBox1.Width = 744
 
-        ' Horizontal lines run from x = 10 to 10 + jiy = 670. The legend's right border is
+        ' Horizontal lines run from x = 10 to 10 + vLastRange = 670. The legend's right border is
         ' hard-coded to 670, so it must move with this value.
-        jiy = 660
+        vLastRange = 660
         If PictureBox1.Width < 10 Then
             Exit Sub
         End If
@@ -48,7 +48,7 @@ Partial Public Class SetugoKekka
         myNx = 40
         myYx = myNx
 
-        myGraph.DrawLine(Pens.Black, 10, myNx, 10 + jiy, myNx)
+        myGraph.DrawLine(Pens.Black, 10, myNx, 10 + vLastRange, myNx)
         myNx = myNx + 14
         myStr = ma.ml.kfx
         mySize = myGraph.MeasureString(myStr, myFont, 1000, myFmt)
@@ -136,15 +136,15 @@ Partial Public Class SetugoKekka
         myVy1 = myNx - Int(mySize.Height / 2)
         myGraph.DrawString(myStr, myFont, Brushes.Black, myNx1, myVy1)
 
-        ' Rows are drawn from the last index to the first, so jji(jjj - 1, ...) sits at the top.
-        For myKi = jjj - 1 To 0 Step -1
+        ' Rows are drawn from the last index to the first, so BunkiJyouken(pctWheelDeltaDivision - 1, ...) sits at the top.
+        For myKi = pctWheelDeltaDivision - 1 To 0 Step -1
             ' The separator goes 14 px above the text centre, which gives each row a 28 px band.
             myNx = myNx + 14
-            myGraph.DrawLine(Pens.Black, 10, myNx, 10 + jiy, myNx)
+            myGraph.DrawLine(Pens.Black, 10, myNx, 10 + vLastRange, myNx)
             myNx = myNx + 14
 
             ' Val turns a non-numeric entry into 0 before formatting.
-            myStr = Format(Val(jji(myKi, 0)), ma.ml.lqi)
+            myStr = Format(Val(BunkiJyouken(myKi, 0)), ma.ml.lqi)
             mySize = myGraph.MeasureString(myStr, myFont, 1000, myFmt)
             ' Values are right-aligned 20 px inside the cell's right border: 90 against 110, and
             ' 190 against 210.
@@ -152,14 +152,14 @@ Partial Public Class SetugoKekka
             myVy1 = myNx - Int(mySize.Height / 2)
             myGraph.DrawString(myStr, myFont, Brushes.Black, myNx1, myVy1)
 
-            myStr = Format(Val(jji(myKi, 1)), ma.ml.lqi)
+            myStr = Format(Val(BunkiJyouken(myKi, 1)), ma.ml.lqi)
             mySize = myGraph.MeasureString(myStr, myFont, 1000, myFmt)
             myNx1 = 190 - Int(mySize.Width)
             myVy1 = myNx - Int(mySize.Height / 2)
             myGraph.DrawString(myStr, myFont, Brushes.Black, myNx1, myVy1)
 
             ' Only exactly 1 gives lqj. A 0, an empty entry or any other value gives lqk.
-            If Val(jji(myKi, 2)) = 1 Then
+            If Val(BunkiJyouken(myKi, 2)) = 1 Then
                 myStr = ma.ml.lqj
             Else
                 myStr = ma.ml.lqk
@@ -170,7 +170,7 @@ Partial Public Class SetugoKekka
             myGraph.DrawString(myStr, myFont, Brushes.Black, myNx1, myVy1)
 
 
-            If Val(jji(myKi, 3)) = 1 Then
+            If Val(BunkiJyouken(myKi, 3)) = 1 Then
                 myStr = ma.ml.lqj
             Else
                 myStr = ma.ml.lqk
@@ -184,11 +184,11 @@ Partial Public Class SetugoKekka
             ' The codes 1 and 31 share one judgement, 2 and 32 another, and 33 a third. Every
             ' other code falls to lql, which the legend does not list. The legend labels below use
             ' the same three strings, so they match the rows.
-            If Val(jji(myKi, 4)) = 1 Or Val(jji(myKi, 4)) = 31 Then
+            If Val(BunkiJyouken(myKi, 4)) = 1 Or Val(BunkiJyouken(myKi, 4)) = 31 Then
                 myStr = ma.ml.lgl 'OK2003/07/24
-            ElseIf Val(jji(myKi, 4)) = 2 Or Val(jji(myKi, 4)) = 32 Then
+            ElseIf Val(BunkiJyouken(myKi, 4)) = 2 Or Val(BunkiJyouken(myKi, 4)) = 32 Then
                 myStr = ma.ml.lgo
-            ElseIf (Val(jji(myKi, 4)) = 33) Then
+            ElseIf (Val(BunkiJyouken(myKi, 4)) = 33) Then
                 myStr = ma.ml.lgr 'OK2003/07/24
             Else
                 myStr = ma.ml.lql '2004-12-15(3)
@@ -204,7 +204,7 @@ Partial Public Class SetugoKekka
         myNx = myNx + 14
         ' The vertical lines that follow use myYx as the table top. They must be drawn before myYx
         ' is moved to the legend.
-        myGraph.DrawLine(Pens.Black, 10, myNx, 10 + jiy, myNx)
+        myGraph.DrawLine(Pens.Black, 10, myNx, 10 + vLastRange, myNx)
 
         '縦線を引く
         myGraph.DrawLine(Pens.Black, 10, myYx, 10, myNx)
@@ -212,11 +212,11 @@ Partial Public Class SetugoKekka
         myGraph.DrawLine(Pens.Black, 10 + 200, myYx, 10 + 200, myNx)
         myGraph.DrawLine(Pens.Black, 10 + 300, myYx, 10 + 300, myNx)
         myGraph.DrawLine(Pens.Black, 10 + 400, myYx, 10 + 400, myNx)
-        myGraph.DrawLine(Pens.Black, 10 + jiy, myYx, 10 + jiy, myNx)
+        myGraph.DrawLine(Pens.Black, 10 + vLastRange, myYx, 10 + vLastRange, myNx)
 
         myNx = myNx + 14
         myYx = myNx
-        myGraph.DrawLine(Pens.Black, 10, myNx, 10 + jiy, myNx)
+        myGraph.DrawLine(Pens.Black, 10, myNx, 10 + vLastRange, myNx)
 
         ' The legend uses a different font from the table, so its measured text sizes can differ.
         myFont = New System.Drawing.Font(ma.mh.InsatuFont, 9.0!, System.Drawing.FontStyle.Regular)
@@ -237,7 +237,7 @@ Partial Public Class SetugoKekka
         myNx = myNx + 14
         ' myVy marks the top of the first legend row, where the label divider at x = 80 begins.
         myVy = myNx
-        myGraph.DrawLine(Pens.Black, 10, myNx, 10 + jiy, myNx)
+        myGraph.DrawLine(Pens.Black, 10, myNx, 10 + vLastRange, myNx)
 
         myNx = myNx + 14
         myStr = ma.ml.lgl
@@ -268,7 +268,7 @@ Partial Public Class SetugoKekka
         myGraph.DrawString(myStr, myFont, Brushes.Black, myNx1, myVy1)
 
         myNx = myNx + 14
-        myGraph.DrawLine(Pens.Black, 10, myNx, 10 + jiy, myNx)
+        myGraph.DrawLine(Pens.Black, 10, myNx, 10 + vLastRange, myNx)
 
         myNx = myNx + 14
         myStr = ma.ml.lgo
@@ -297,7 +297,7 @@ Partial Public Class SetugoKekka
         myGraph.DrawString(myStr, myFont, Brushes.Black, myNx1, myVy1)
 
         myNx = myNx + 14
-        myGraph.DrawLine(Pens.Black, 10, myNx, 10 + jiy, myNx)
+        myGraph.DrawLine(Pens.Black, 10, myNx, 10 + vLastRange, myNx)
 
         myNx = myNx + 14
         myStr = ma.ml.lgr
@@ -352,7 +352,7 @@ Partial Public Class SetugoKekka
         myGraph.DrawString(myStr, myFont, Brushes.Black, myNx1, myVy1)
 
         myNx = myNx + 14
-        myGraph.DrawLine(Pens.Black, 10, myNx, 10 + jiy, myNx)
+        myGraph.DrawLine(Pens.Black, 10, myNx, 10 + vLastRange, myNx)
 
         '縦線を引く
         myGraph.DrawLine(Pens.Black, 10, myYx, 10, myNx)

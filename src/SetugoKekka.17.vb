@@ -33,7 +33,7 @@ Partial Public Class SetugoKekka
         ' height are still produced.
         On Error Resume Next
 
-        myFont = New Font(GCom.GetGothic, 9, FontStyle.Regular)
+        myFont = New Font(ml.GetGothic, 9, FontStyle.Regular)
 
         myStringFormat = New StringFormat
 
@@ -56,39 +56,39 @@ Partial Public Class SetugoKekka
                 blnShutsuryoku(1) = True
                 ' Flags 11–14 are shared by type 2 and type 5 elements. Either type sets them, and
                 ' the four rows below cannot tell which type did.
-                If ma.mh.CadData(intFor, 5) = GCom.K_TUKARITU() Then
+                If ma.mh.CadData(intFor, 5) = ml.K_TUKARITU() Then
                     blnShutsuryoku(11) = True
-                ElseIf ma.mh.CadData(intFor, 5) = GCom.K_ITHKW_X() Or _
-                       ma.mh.CadData(intFor, 5) = GCom.K_ITHKW_Y() Or _
-                       ma.mh.CadData(intFor, 5) = GCom.K_ITHKW_XY() Or _
-                       ma.mh.CadData(intFor, 5) = GCom.K_ITHKW_BW() Or _
-                       ma.mh.CadData(intFor, 5) = GCom.K_ITHKW_W() Or _
-                       ma.mh.CadData(intFor, 5) = GCom.K_ITHKW_WX() Then
+                ElseIf ma.mh.CadData(intFor, 5) = ml.K_ITHKW_X() Or _
+                       ma.mh.CadData(intFor, 5) = ml.K_ITHKW_Y() Or _
+                       ma.mh.CadData(intFor, 5) = ml.K_ITHKW_XY() Or _
+                       ma.mh.CadData(intFor, 5) = ml.K_ITHKW_BW() Or _
+                       ma.mh.CadData(intFor, 5) = ml.K_ITHKW_W() Or _
+                       ma.mh.CadData(intFor, 5) = ml.K_ITHKW_WX() Then
                     ' Any of the six K_ITHKW_* values listed sets the same flag 12, which is shown
                     ' on a single row.
                     blnShutsuryoku(12) = True
-                ElseIf ma.mh.CadData(intFor, 5) = GCom.K_ITHKW_OT() Or _
-                       ma.mh.CadData(intFor, 5) = GCom.K_ITHKW_MS() Then
+                ElseIf ma.mh.CadData(intFor, 5) = ml.K_ITHKW_OT() Or _
+                       ma.mh.CadData(intFor, 5) = ml.K_ITHKW_MS() Then
                     blnShutsuryoku(13) = True
-                ElseIf ma.mh.CadData(intFor, 5) = GCom.K_ITHKW_KK() Then
+                ElseIf ma.mh.CadData(intFor, 5) = ml.K_ITHKW_KK() Then
                     blnShutsuryoku(14) = True
                 End If
             ElseIf ma.mh.CadData(intFor, 0) = 5 Then
                 'セットバック形状
                 blnShutsuryoku(2) = True
-                If ma.mh.CadData(intFor, 5) = GCom.K_TUKARITU() Then
+                If ma.mh.CadData(intFor, 5) = ml.K_TUKARITU() Then
                     blnShutsuryoku(11) = True
-                ElseIf ma.mh.CadData(intFor, 5) = GCom.K_ITHKW_X() Or _
-                       ma.mh.CadData(intFor, 5) = GCom.K_ITHKW_Y() Or _
-                       ma.mh.CadData(intFor, 5) = GCom.K_ITHKW_XY() Or _
-                       ma.mh.CadData(intFor, 5) = GCom.K_ITHKW_BW() Or _
-                       ma.mh.CadData(intFor, 5) = GCom.K_ITHKW_W() Or _
-                       ma.mh.CadData(intFor, 5) = GCom.K_ITHKW_WX() Then
+                ElseIf ma.mh.CadData(intFor, 5) = ml.K_ITHKW_X() Or _
+                       ma.mh.CadData(intFor, 5) = ml.K_ITHKW_Y() Or _
+                       ma.mh.CadData(intFor, 5) = ml.K_ITHKW_XY() Or _
+                       ma.mh.CadData(intFor, 5) = ml.K_ITHKW_BW() Or _
+                       ma.mh.CadData(intFor, 5) = ml.K_ITHKW_W() Or _
+                       ma.mh.CadData(intFor, 5) = ml.K_ITHKW_WX() Then
                     blnShutsuryoku(12) = True
-                ElseIf ma.mh.CadData(intFor, 5) = GCom.K_ITHKW_OT() Or _
-                       ma.mh.CadData(intFor, 5) = GCom.K_ITHKW_MS() Then
+                ElseIf ma.mh.CadData(intFor, 5) = ml.K_ITHKW_OT() Or _
+                       ma.mh.CadData(intFor, 5) = ml.K_ITHKW_MS() Then
                     blnShutsuryoku(13) = True
-                ElseIf ma.mh.CadData(intFor, 5) = GCom.K_ITHKW_KK() Then
+                ElseIf ma.mh.CadData(intFor, 5) = ml.K_ITHKW_KK() Then
                     blnShutsuryoku(14) = True
                 End If
             ElseIf ma.mh.CadData(intFor, 0) = 10 Then
@@ -120,7 +120,7 @@ Partial Public Class SetugoKekka
 
                 ' Flags 31 and 32 are shared by types 21 and 51. Any column 5 value other than
                 ' K_TUKARITU, including an empty one, counts as flag 32.
-                If ma.mh.CadData(intFor, 5) = GCom.K_TUKARITU() Then
+                If ma.mh.CadData(intFor, 5) = ml.K_TUKARITU() Then
                     '通常の通り芯の場合
                     blnShutsuryoku(31) = True
                 Else
@@ -129,7 +129,7 @@ Partial Public Class SetugoKekka
             ElseIf ma.mh.CadData(intFor, 0) = 51 Then
                 blnShutsuryoku(21) = True
 
-                If ma.mh.CadData(intFor, 5) = GCom.K_TUKARITU() Then
+                If ma.mh.CadData(intFor, 5) = ml.K_TUKARITU() Then
                     '通常の通り芯の場合
                     blnShutsuryoku(31) = True
                 Else
@@ -178,9 +178,9 @@ Partial Public Class SetugoKekka
         ' at 82, line at 96, first row at 110.
         dblTate = 20
 
-        strMoji = GCom.W4T_KekkaToben()
+        strMoji = ml.W4T_KekkaToben()
         ' The title alone uses 12 pt bold.
-        myFont = New Font(GCom.GetGothic, 12, FontStyle.Bold)
+        myFont = New Font(ml.GetGothic, 12, FontStyle.Bold)
 
         ' Text wraps only beyond a 1000 px layout width, which is wider than the canvas. Measured
         ' heights are therefore for the text as laid out within that width.
@@ -202,9 +202,9 @@ Partial Public Class SetugoKekka
 
         dblTate = dblTate + 14
 
-        strMoji = GCom.W4T_NaiyouMemo()
+        strMoji = ml.W4T_NaiyouMemo()
         ' From here on, all text uses 9 pt regular, including the set-back table.
-        myFont = New Font(GCom.GetGothic, 9, FontStyle.Regular)
+        myFont = New Font(ml.GetGothic, 9, FontStyle.Regular)
         mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
         sngMojiX = 277 - Int(mySizeF.Width / 2)
         sngMojiY = dblTate - Int(mySizeF.Height / 2)
@@ -220,19 +220,19 @@ Partial Public Class SetugoKekka
         dblTate = dblTate + 14
 
 
-        strMoji = GCom.W4T_KeijoHoho()
+        strMoji = ml.W4T_KeijoHoho()
         mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
         sngMojiX = 110 - Int(mySizeF.Width / 2)
         sngMojiY = dblTate - Int(mySizeF.Height / 2)
         myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
-        strMoji = GCom.W4T_Hyoka()
+        strMoji = ml.W4T_Hyoka()
         mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
         sngMojiX = 310 - Int(mySizeF.Width / 2)
         sngMojiY = dblTate - Int(mySizeF.Height / 2)
         myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
-        strMoji = GCom.W4T_kakuho()
+        strMoji = ml.W4T_kakuho()
         mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
         sngMojiX = 477 - Int(mySizeF.Width / 2)
         sngMojiY = dblTate - Int(mySizeF.Height / 2)
@@ -244,13 +244,13 @@ Partial Public Class SetugoKekka
 
         dblTate = dblTate + 14
 
-        strMoji = GCom.W4T_InshuHoho()
+        strMoji = ml.W4T_InshuHoho()
         mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
         sngMojiX = 110 - Int(mySizeF.Width / 2)
         sngMojiY = dblTate - Int(mySizeF.Height / 2)
         myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
-        strMoji = GCom.W4T_InshuHoho()
+        strMoji = ml.W4T_InshuHoho()
         mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
         ' Row labels in the middle column are left-aligned at x=244, 34 px right of the divider at
         ' 210, rather than centred like the headers at 310.
@@ -261,7 +261,7 @@ Partial Public Class SetugoKekka
         ' When the flag is False an empty string is drawn, so the cell stays blank. The y step
         ' still runs, so the row keeps its place in the table.
         If blnShutsuryoku(0) = True Then
-            strMoji = GCom.KekkaShowHyoujiMaru() '"○"
+            strMoji = ml.KekkaShowHyoujiMaru() '"○"
         Else
             strMoji = ""
         End If
@@ -276,20 +276,20 @@ Partial Public Class SetugoKekka
 
         dblTate = dblTate + 14
 
-        strMoji = GCom.W4T_Setubi_SetuKabe_Memo1()
+        strMoji = ml.W4T_Setubi_SetuKabe_Memo1()
         mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
         sngMojiX = 110 - Int(mySizeF.Width / 2)
         sngMojiY = dblTate - Int(mySizeF.Height / 2)
         myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
-        strMoji = GCom.W4T_InshuKumiawase()
+        strMoji = ml.W4T_InshuKumiawase()
         mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
         sngMojiX = 244
         sngMojiY = dblTate - Int(mySizeF.Height / 2)
         myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
         If blnShutsuryoku(1) = True Then
-            strMoji = GCom.KekkaShowHyoujiMaru() '"○"
+            strMoji = ml.KekkaShowHyoujiMaru() '"○"
         Else
             strMoji = ""
         End If
@@ -300,14 +300,14 @@ Partial Public Class SetugoKekka
 
         dblTate = dblTate + 20
 
-        strMoji = GCom.W4T_HeightHosei()
+        strMoji = ml.W4T_HeightHosei()
         mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
         sngMojiX = 244
         sngMojiY = dblTate - Int(mySizeF.Height / 2)
         myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
         If blnShutsuryoku(2) = True Then
-            strMoji = GCom.KekkaShowHyoujiMaru() '"○"
+            strMoji = ml.KekkaShowHyoujiMaru() '"○"
         Else
             strMoji = ""
         End If
@@ -318,7 +318,7 @@ Partial Public Class SetugoKekka
 
         dblTate = dblTate + 20
 
-        strMoji = GCom.K_TUKARITU()
+        strMoji = ml.K_TUKARITU()
         mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
         sngMojiX = 244
         sngMojiY = dblTate - Int(mySizeF.Height / 2)
@@ -327,7 +327,7 @@ Partial Public Class SetugoKekka
         ' Rows 11–14 and rows 31–32 show the W4T_Setubi_Grid_Katamae1 text instead of the
         ' KekkaShowHyoujiMaru mark.
         If blnShutsuryoku(11) = True Then
-            strMoji = GCom.W4T_Setubi_Grid_Katamae1() '"右/上"
+            strMoji = ml.W4T_Setubi_Grid_Katamae1() '"右/上"
         Else
             strMoji = ""
         End If
@@ -338,14 +338,14 @@ Partial Public Class SetugoKekka
 
         dblTate = dblTate + 20
 
-        strMoji = GCom.K_ITHKW_X()
+        strMoji = ml.K_ITHKW_X()
         mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
         sngMojiX = 244
         sngMojiY = dblTate - Int(mySizeF.Height / 2)
         myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
         If blnShutsuryoku(12) = True Then
-            strMoji = GCom.W4T_Setubi_Grid_Katamae1() '"右/上"
+            strMoji = ml.W4T_Setubi_Grid_Katamae1() '"右/上"
         Else
             strMoji = ""
         End If
@@ -356,14 +356,14 @@ Partial Public Class SetugoKekka
 
         dblTate = dblTate + 20
 
-        strMoji = GCom.K_ITHKW_OT()
+        strMoji = ml.K_ITHKW_OT()
         mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
         sngMojiX = 244
         sngMojiY = dblTate - Int(mySizeF.Height / 2)
         myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
         If blnShutsuryoku(13) = True Then
-            strMoji = GCom.W4T_Setubi_Grid_Katamae1() '"右/上"
+            strMoji = ml.W4T_Setubi_Grid_Katamae1() '"右/上"
         Else
             strMoji = ""
         End If
@@ -374,14 +374,14 @@ Partial Public Class SetugoKekka
 
         dblTate = dblTate + 20
 
-        strMoji = GCom.K_ITHKW_KK()
+        strMoji = ml.K_ITHKW_KK()
         mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
         sngMojiX = 244
         sngMojiY = dblTate - Int(mySizeF.Height / 2)
         myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
         If blnShutsuryoku(14) = True Then
-            strMoji = GCom.W4T_Setubi_Grid_Katamae1() '"右/上"
+            strMoji = ml.W4T_Setubi_Grid_Katamae1() '"右/上"
         Else
             strMoji = ""
         End If
@@ -392,14 +392,14 @@ Partial Public Class SetugoKekka
 
         dblTate = dblTate + 20
 
-        strMoji = GCom.W3T_KihonKeijo()
+        strMoji = ml.W3T_KihonKeijo()
         mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
         sngMojiX = 244
         sngMojiY = dblTate - Int(mySizeF.Height / 2)
         myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
         If blnShutsuryoku(3) = True Then
-            strMoji = GCom.KekkaShowHyoujiMaru() '"○"
+            strMoji = ml.KekkaShowHyoujiMaru() '"○"
         Else
             strMoji = ""
         End If
@@ -410,14 +410,14 @@ Partial Public Class SetugoKekka
 
         dblTate = dblTate + 20
 
-        strMoji = GCom.W3T_Joken()
+        strMoji = ml.W3T_Joken()
         mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
         sngMojiX = 244
         sngMojiY = dblTate - Int(mySizeF.Height / 2)
         myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
         If blnShutsuryoku(10) = True Then
-            strMoji = GCom.KekkaShowHyoujiMaru() '"○"
+            strMoji = ml.KekkaShowHyoujiMaru() '"○"
         Else
             strMoji = ""
         End If
@@ -432,20 +432,20 @@ Partial Public Class SetugoKekka
 
         dblTate = dblTate + 14
 
-        strMoji = GCom.W4T_HankoHosei()
+        strMoji = ml.W4T_HankoHosei()
         mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
         sngMojiX = 110 - Int(mySizeF.Width / 2)
         sngMojiY = dblTate - Int(mySizeF.Height / 2)
         myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
-        strMoji = GCom.W4T_NotTaishoKabeHanko()
+        strMoji = ml.W4T_NotTaishoKabeHanko()
         mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
         sngMojiX = 244
         sngMojiY = dblTate - Int(mySizeF.Height / 2)
         myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
         If blnShutsuryoku(4) = True Then
-            strMoji = GCom.KekkaShowHyoujiMaru() '"○"
+            strMoji = ml.KekkaShowHyoujiMaru() '"○"
         Else
             strMoji = ""
         End If
@@ -456,14 +456,14 @@ Partial Public Class SetugoKekka
 
         dblTate = dblTate + 20
 
-        strMoji = GCom.W4T_DistKabeNaiNot()
+        strMoji = ml.W4T_DistKabeNaiNot()
         mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
         sngMojiX = 244
         sngMojiY = dblTate - Int(mySizeF.Height / 2)
         myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
         If blnShutsuryoku(5) = True Then
-            strMoji = GCom.KekkaShowHyoujiMaru() '"○"
+            strMoji = ml.KekkaShowHyoujiMaru() '"○"
         Else
             strMoji = ""
         End If
@@ -478,20 +478,20 @@ Partial Public Class SetugoKekka
 
         dblTate = dblTate + 14
 
-        strMoji = GCom.W4T_HiuchiMenkin()
+        strMoji = ml.W4T_HiuchiMenkin()
         mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
         sngMojiX = 110 - Int(mySizeF.Width / 2)
         sngMojiY = dblTate - Int(mySizeF.Height / 2)
         myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
-        strMoji = GCom.W4T_TooshiBashira()
+        strMoji = ml.W4T_TooshiBashira()
         mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
         sngMojiX = 244
         sngMojiY = dblTate - Int(mySizeF.Height / 2)
         myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
         If blnShutsuryoku(6) = True Then
-            strMoji = GCom.KekkaShowHyoujiMaru() '"○"
+            strMoji = ml.KekkaShowHyoujiMaru() '"○"
         Else
             strMoji = ""
         End If
@@ -502,14 +502,14 @@ Partial Public Class SetugoKekka
 
         dblTate = dblTate + 20
 
-        strMoji = GCom.W4T_NotTaishoSetsugoBu()
+        strMoji = ml.W4T_NotTaishoSetsugoBu()
         mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
         sngMojiX = 244
         sngMojiY = dblTate - Int(mySizeF.Height / 2)
         myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
         If blnShutsuryoku(7) = True Then
-            strMoji = GCom.KekkaShowHyoujiMaru() '"○"
+            strMoji = ml.KekkaShowHyoujiMaru() '"○"
         Else
             strMoji = ""
         End If
@@ -520,14 +520,14 @@ Partial Public Class SetugoKekka
 
         dblTate = dblTate + 20
 
-        strMoji = GCom.W4T_KoyaBariTrs()
+        strMoji = ml.W4T_KoyaBariTrs()
         mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
         sngMojiX = 244
         sngMojiY = dblTate - Int(mySizeF.Height / 2)
         myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
         If blnShutsuryoku(8) = True Then
-            strMoji = GCom.KekkaShowHyoujiMaru() '"○"
+            strMoji = ml.KekkaShowHyoujiMaru() '"○"
         Else
             strMoji = ""
         End If
@@ -542,20 +542,20 @@ Partial Public Class SetugoKekka
 
         dblTate = dblTate + 14
 
-        strMoji = GCom.W4T_KoyaBariHosei()
+        strMoji = ml.W4T_KoyaBariHosei()
         mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
         sngMojiX = 110 - Int(mySizeF.Width / 2)
         sngMojiY = dblTate - Int(mySizeF.Height / 2)
         myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
-        strMoji = GCom.W4T_KoyaBariTerm()
+        strMoji = ml.W4T_KoyaBariTerm()
         mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
         sngMojiX = 244
         sngMojiY = dblTate - Int(mySizeF.Height / 2)
         myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
         If blnShutsuryoku(9) = True Then
-            strMoji = GCom.KekkaShowHyoujiMaru() '"○"
+            strMoji = ml.KekkaShowHyoujiMaru() '"○"
         Else
             strMoji = ""
         End If
@@ -570,13 +570,13 @@ Partial Public Class SetugoKekka
 
         dblTate = dblTate + 14
 
-        strMoji = GCom.W4T_Diagonal_member_Hosei()
+        strMoji = ml.W4T_Diagonal_member_Hosei()
         mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
         sngMojiX = 110 - Int(mySizeF.Width / 2)
         sngMojiY = dblTate - Int(mySizeF.Height / 2)
         myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
-        strMoji = GCom.W3T_SujikaiVertical_count()
+        strMoji = ml.W3T_SujikaiVertical_count()
         mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
         sngMojiX = 244
         sngMojiY = dblTate - Int(mySizeF.Height / 2)
@@ -585,7 +585,7 @@ Partial Public Class SetugoKekka
         ' These four rows test counts held on mCalcKabeData, not flags from the scan. A count
         ' above zero, meaning at least one item, draws the mark.
         If ma.mh.YSinCount > 0 Then
-            strMoji = GCom.KekkaShowHyoujiMaru() '"○"
+            strMoji = ml.KekkaShowHyoujiMaru() '"○"
         Else
             strMoji = ""
         End If
@@ -596,14 +596,14 @@ Partial Public Class SetugoKekka
 
         dblTate = dblTate + 20
 
-        strMoji = GCom.W3T_SujikaiSansyou_count()
+        strMoji = ml.W3T_SujikaiSansyou_count()
         mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
         sngMojiX = 244
         sngMojiY = dblTate - Int(mySizeF.Height / 2)
         myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
         If ma.mh.XSinCount > 0 Then
-            strMoji = GCom.KekkaShowHyoujiMaru() '"○"
+            strMoji = ml.KekkaShowHyoujiMaru() '"○"
         Else
             strMoji = ""
         End If
@@ -614,14 +614,14 @@ Partial Public Class SetugoKekka
 
         dblTate = dblTate + 20
 
-        strMoji = GCom.W3T_SujikaiNaname_count()
+        strMoji = ml.W3T_SujikaiNaname_count()
         mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
         sngMojiX = 244
         sngMojiY = dblTate - Int(mySizeF.Height / 2)
         myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
         If ma.mh.NanameSinCount > 0 Then
-            strMoji = GCom.KekkaShowHyoujiMaru() '"○"
+            strMoji = ml.KekkaShowHyoujiMaru() '"○"
         Else
             strMoji = ""
         End If
@@ -636,20 +636,20 @@ Partial Public Class SetugoKekka
 
         dblTate = dblTate + 14
 
-        strMoji = GCom.W4T_JusokuHosei()
+        strMoji = ml.W4T_JusokuHosei()
         mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
         sngMojiX = 110 - Int(mySizeF.Width / 2)
         sngMojiY = dblTate - Int(mySizeF.Height / 2)
         myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
-        strMoji = GCom.W3T_JusokuCount()
+        strMoji = ml.W3T_JusokuCount()
         mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
         sngMojiX = 244
         sngMojiY = dblTate - Int(mySizeF.Height / 2)
         myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
         If ma.mh.JusokuCount > 0 Then
-            strMoji = GCom.KekkaShowHyoujiMaru() '"○"
+            strMoji = ml.KekkaShowHyoujiMaru() '"○"
         Else
             strMoji = ""
         End If
@@ -692,7 +692,7 @@ Partial Public Class SetugoKekka
 
             dblTate = dblTate + 14
 
-            strMoji = GCom.GW4T_SetBack_TyousetuKahiMemo1()
+            strMoji = ml.GW4T_SetBack_TyousetuKahiMemo1()
             mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
             sngMojiX = 277 - Int(mySizeF.Width / 2)
             sngMojiY = dblTate - Int(mySizeF.Height / 2)
@@ -708,19 +708,19 @@ Partial Public Class SetugoKekka
 
             dblTate = dblTate + 14
 
-            strMoji = GCom.W4T_KeijoHoho()
+            strMoji = ml.W4T_KeijoHoho()
             mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
             sngMojiX = 110 - Int(mySizeF.Width / 2)
             sngMojiY = dblTate - Int(mySizeF.Height / 2)
             myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
-            strMoji = GCom.W4T_Hyoka()
+            strMoji = ml.W4T_Hyoka()
             mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
             sngMojiX = 310 - Int(mySizeF.Width / 2)
             sngMojiY = dblTate - Int(mySizeF.Height / 2)
             myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
-            strMoji = GCom.W4T_kakuho()
+            strMoji = ml.W4T_kakuho()
             mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
             sngMojiX = 477 - Int(mySizeF.Width / 2)
             sngMojiY = dblTate - Int(mySizeF.Height / 2)
@@ -732,20 +732,20 @@ Partial Public Class SetugoKekka
 
             dblTate = dblTate + 14
 
-            strMoji = GCom.W4T_TyousetsuJohoDaiq()
+            strMoji = ml.W4T_TyousetsuJohoDaiq()
             mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
             sngMojiX = 110 - Int(mySizeF.Width / 2)
             sngMojiY = dblTate - Int(mySizeF.Height / 2)
             myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
-            strMoji = GCom.W4T_InshuKumiawase()
+            strMoji = ml.W4T_InshuKumiawase()
             mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
             sngMojiX = 244
             sngMojiY = dblTate - Int(mySizeF.Height / 2)
             myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
             If blnShutsuryoku(20) = True Then
-                strMoji = GCom.KekkaShowHyoujiMaru() '"○"
+                strMoji = ml.KekkaShowHyoujiMaru() '"○"
             Else
                 strMoji = ""
             End If
@@ -756,14 +756,14 @@ Partial Public Class SetugoKekka
 
             dblTate = dblTate + 20
 
-            strMoji = GCom.W4T_HeightHosei()
+            strMoji = ml.W4T_HeightHosei()
             mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
             sngMojiX = 244
             sngMojiY = dblTate - Int(mySizeF.Height / 2)
             myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
             If blnShutsuryoku(21) = True Then
-                strMoji = GCom.KekkaShowHyoujiMaru() '"○"
+                strMoji = ml.KekkaShowHyoujiMaru() '"○"
             Else
                 strMoji = ""
             End If
@@ -773,14 +773,14 @@ Partial Public Class SetugoKekka
             myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
             dblTate = dblTate + 20
-            strMoji = GCom.K_TUKARITU()
+            strMoji = ml.K_TUKARITU()
             mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
             sngMojiX = 244
             sngMojiY = dblTate - Int(mySizeF.Height / 2)
             myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
             If blnShutsuryoku(31) = True Then
-                strMoji = GCom.W4T_Setubi_Grid_Katamae1() '"右/上"
+                strMoji = ml.W4T_Setubi_Grid_Katamae1() '"右/上"
             Else
                 strMoji = ""
             End If
@@ -791,14 +791,14 @@ Partial Public Class SetugoKekka
 
             dblTate = dblTate + 20
 
-            strMoji = GCom.W3T_LimitKabe()
+            strMoji = ml.W3T_LimitKabe()
             mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
             sngMojiX = 244
             sngMojiY = dblTate - Int(mySizeF.Height / 2)
             myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
             If blnShutsuryoku(32) = True Then
-                strMoji = GCom.W4T_Setubi_Grid_Katamae1() '"右/上"
+                strMoji = ml.W4T_Setubi_Grid_Katamae1() '"右/上"
             Else
                 strMoji = ""
             End If
@@ -813,20 +813,20 @@ Partial Public Class SetugoKekka
 
             dblTate = dblTate + 14
 
-            strMoji = GCom.W4T_HankoHosei()
+            strMoji = ml.W4T_HankoHosei()
             mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
             sngMojiX = 110 - Int(mySizeF.Width / 2)
             sngMojiY = dblTate - Int(mySizeF.Height / 2)
             myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
-            strMoji = GCom.W4T_JikuTaTrs()
+            strMoji = ml.W4T_JikuTaTrs()
             mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
             sngMojiX = 244
             sngMojiY = dblTate - Int(mySizeF.Height / 2)
             myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
             If blnShutsuryoku(22) = True Then
-                strMoji = GCom.KekkaShowHyoujiMaru() '"○"
+                strMoji = ml.KekkaShowHyoujiMaru() '"○"
             Else
                 strMoji = ""
             End If
@@ -841,13 +841,13 @@ Partial Public Class SetugoKekka
 
             dblTate = dblTate + 14
 
-            strMoji = GCom.W4T_RyEndAdjust()
+            strMoji = ml.W4T_RyEndAdjust()
             mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
             sngMojiX = 110 - Int(mySizeF.Width / 2)
             sngMojiY = dblTate - Int(mySizeF.Height / 2)
             myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
-            strMoji = GCom.W4T_NotTaishoEndAdjust()
+            strMoji = ml.W4T_NotTaishoEndAdjust()
             mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
             sngMojiX = 244
             sngMojiY = dblTate - Int(mySizeF.Height / 2)
@@ -856,7 +856,7 @@ Partial Public Class SetugoKekka
             ' This row reads flag 24 (type 13) and the next row reads flag 23 (type 12). Rows are
             ' tied to flags by index, not by their order on the table.
             If blnShutsuryoku(24) = True Then
-                strMoji = GCom.KekkaShowHyoujiMaru() '"○"
+                strMoji = ml.KekkaShowHyoujiMaru() '"○"
             Else
                 strMoji = ""
             End If
@@ -867,14 +867,14 @@ Partial Public Class SetugoKekka
 
             dblTate = dblTate + 20
 
-            strMoji = GCom.W3T_RyoEndJunKabe()
+            strMoji = ml.W3T_RyoEndJunKabe()
             mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
             sngMojiX = 244
             sngMojiY = dblTate - Int(mySizeF.Height / 2)
             myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
             If blnShutsuryoku(23) = True Then
-                strMoji = GCom.KekkaShowHyoujiMaru() '"○"
+                strMoji = ml.KekkaShowHyoujiMaru() '"○"
             Else
                 strMoji = ""
             End If
@@ -889,20 +889,20 @@ Partial Public Class SetugoKekka
 
             dblTate = dblTate + 14
 
-            strMoji = GCom.W3T_tyojyo_hosei()
+            strMoji = ml.W3T_tyojyo_hosei()
             mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
             sngMojiX = 110 - Int(mySizeF.Width / 2)
             sngMojiY = dblTate - Int(mySizeF.Height / 2)
             myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
-            strMoji = GCom.W3T_not_cho_jyo()
+            strMoji = ml.W3T_not_cho_jyo()
             mySizeF = myGraphics.MeasureString(strMoji, myFont, 1000, myStringFormat)
             sngMojiX = 244
             sngMojiY = dblTate - Int(mySizeF.Height / 2)
             myGraphics.DrawString(strMoji, myFont, Brushes.Black, sngMojiX, sngMojiY)
 
             If blnShutsuryoku(25) = True Then
-                strMoji = GCom.KekkaShowHyoujiMaru() '"○"
+                strMoji = ml.KekkaShowHyoujiMaru() '"○"
             Else
                 strMoji = ""
             End If

@@ -43,12 +43,12 @@ Partial Public Class SetugoKekka
                 ' Each wall line takes 17 px, on top of 110 px and 100 px margins. Example: 4
                 ' X-lines and 3 Y-lines give 110 + 5 * 17 + 100 = 295.
                 PictureBox1.Height = 110 + ((mh.KabeSenCount1X + mh.KabeSenCount1Y - 2) * 17) + 100
-                Call KabeSenKeisu()
+                Call jjo()
 
             Else
                 mh.KaiHyoji = 1
                 PictureBox1.Height = 110 + ((mh.KabeSenCount2X + mh.KabeSenCount2Y - 2) * 17) + 100
-                Call KabeSenKeisu()
+                Call jjo()
             End If
             '------------------------
         ElseIf mh.KabeBaiHyoji = 1 Then
@@ -67,12 +67,12 @@ Partial Public Class SetugoKekka
 
                 ' Same row sizing as the wall-line view, plus a fixed 520 px block.
                 PictureBox1.Height = 110 + ((mh.YukaBairituCount1X + mh.YukaBairituCount1Y - 2) * 17) + 100 + 520
-                Call HiutiBariSiyo()
+                Call jjp()
 
             Else
                 mh.KaiHyoji = 1
                 PictureBox1.Height = 110 + ((mh.YukaBairituCount2X + mh.YukaBairituCount2Y - 2) * 17) + 100 + 520
-                Call HiutiBariSiyo()
+                Call jjp()
             End If
 
             '------------------------
@@ -180,7 +180,7 @@ Partial Public Class SetugoKekka
             Panel1.VerticalScroll.Value = 0
             Panel1.HorizontalScroll.Value = 0
 
-            Call DoumonHyoji()
+            Call jjr()
 
 
         End If
@@ -236,6 +236,16 @@ Partial Public Class SetugoKekka
             Else
                 Panel1.AutoScrollPosition = New Point(-myX, -myY)
             End If
+        End If
+    End Sub
+
+    Private Sub PictureBox1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseDown
+        ' Starts the pan that MouseMove carries out and MouseUp ends: fpos keeps the grip point
+        ' inside the picture.
+        If (PictureBox1.Width > Panel1.Width Or PictureBox1.Height > Panel1.Height) AndAlso e.Button = System.Windows.Forms.MouseButtons.Left Then
+            mouseIsDown = True
+            fpos = e.Location
+            PictureBox1.Cursor = Cursors.Hand
         End If
     End Sub
 

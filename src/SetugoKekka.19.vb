@@ -37,11 +37,11 @@ Partial Public Class SetugoKekka
 		bFlg = False
 		bufText = ""
 		
-		' The jik and jil arrays are cleared only once, here. Any entry a section does not
+		' The strFloor and strFudodome arrays are cleared only once, here. Any entry a section does not
 		' overwrite keeps the value from the previous section.
 		For lc2 = 0 To 7
-			jik(lc2) = 0
-			jil(lc2) = 0
+			strFloor(lc2) = 0
+			strFudodome(lc2) = 0
 		Next lc2
 		For lc2 = 0 To 2
 			For w = 0 To 2
@@ -80,65 +80,65 @@ Partial Public Class SetugoKekka
                     If ma.mh.CadData(LineCount, 0) = 14 And ma.mh.CadData(okiba, 6) = 1 And ma.mh.CadData(LineCount, 9) = ma.mh.CadData(okiba, 9) And ma.mh.CadData(LineCount, 2) = ma.mh.CadData(LineCount, 4) Then
                         If w = 0 Then
                             w = 1
-                            jil(0) = ma.mh.CadData(LineCount, 2)
-                            jil(1) = ma.mh.CadData(LineCount, 2)
-                            jik(0) = ma.mh.CadData(LineCount, 1)
-                            jik(1) = ma.mh.CadData(LineCount, 3)
-                            jik(2) = ma.mh.CadData(LineCount, 1)
-                            jik(3) = ma.mh.CadData(LineCount, 3)
+                            strFudodome(0) = ma.mh.CadData(LineCount, 2)
+                            strFudodome(1) = ma.mh.CadData(LineCount, 2)
+                            strFloor(0) = ma.mh.CadData(LineCount, 1)
+                            strFloor(1) = ma.mh.CadData(LineCount, 3)
+                            strFloor(2) = ma.mh.CadData(LineCount, 1)
+                            strFloor(3) = ma.mh.CadData(LineCount, 3)
                         Else
-                            ' The lowest Y line is kept with its X span in jik(0) and jik(1), and
-                            ' the highest in jik(2) and jik(3). For lines at Y 0, 3000 and 1500,
-                            ' jil ends as 0 and 3000.
-                            If jil(0) > ma.mh.CadData(LineCount, 2) Then
-                                jil(0) = ma.mh.CadData(LineCount, 2)
-                                jik(0) = ma.mh.CadData(LineCount, 1)
-                                jik(1) = ma.mh.CadData(LineCount, 3)
+                            ' The lowest Y line is kept with its X span in strFloor(0) and strFloor(1), and
+                            ' the highest in strFloor(2) and strFloor(3). For lines at Y 0, 3000 and 1500,
+                            ' strFudodome ends as 0 and 3000.
+                            If strFudodome(0) > ma.mh.CadData(LineCount, 2) Then
+                                strFudodome(0) = ma.mh.CadData(LineCount, 2)
+                                strFloor(0) = ma.mh.CadData(LineCount, 1)
+                                strFloor(1) = ma.mh.CadData(LineCount, 3)
                             End If
-                            If jil(1) < ma.mh.CadData(LineCount, 2) Then
-                                jil(1) = ma.mh.CadData(LineCount, 2)
-                                jik(2) = ma.mh.CadData(LineCount, 1)
-                                jik(3) = ma.mh.CadData(LineCount, 3)
+                            If strFudodome(1) < ma.mh.CadData(LineCount, 2) Then
+                                strFudodome(1) = ma.mh.CadData(LineCount, 2)
+                                strFloor(2) = ma.mh.CadData(LineCount, 1)
+                                strFloor(3) = ma.mh.CadData(LineCount, 3)
                             End If
                         End If
                     ElseIf ma.mh.CadData(LineCount, 0) = 14 And ma.mh.CadData(okiba, 6) = 2 And ma.mh.CadData(LineCount, 9) = ma.mh.CadData(okiba, 9) And ma.mh.CadData(LineCount, 1) = ma.mh.CadData(LineCount, 3) Then
                         ' This is the same as direction 1 with the axes swapped: vertical lines,
-                        ' with X in jik and Y spans in jil.
+                        ' with X in strFloor and Y spans in strFudodome.
                         If w = 0 Then
                             w = 1
-                            jik(0) = ma.mh.CadData(LineCount, 1)
-                            jik(1) = ma.mh.CadData(LineCount, 1)
-                            jil(0) = ma.mh.CadData(LineCount, 2)
-                            jil(1) = ma.mh.CadData(LineCount, 4)
-                            jil(2) = ma.mh.CadData(LineCount, 2)
-                            jil(3) = ma.mh.CadData(LineCount, 4)
+                            strFloor(0) = ma.mh.CadData(LineCount, 1)
+                            strFloor(1) = ma.mh.CadData(LineCount, 1)
+                            strFudodome(0) = ma.mh.CadData(LineCount, 2)
+                            strFudodome(1) = ma.mh.CadData(LineCount, 4)
+                            strFudodome(2) = ma.mh.CadData(LineCount, 2)
+                            strFudodome(3) = ma.mh.CadData(LineCount, 4)
                         Else
-                            If jik(0) > ma.mh.CadData(LineCount, 1) Then
-                                jik(0) = ma.mh.CadData(LineCount, 1)
-                                jil(0) = ma.mh.CadData(LineCount, 2)
-                                jil(1) = ma.mh.CadData(LineCount, 4)
+                            If strFloor(0) > ma.mh.CadData(LineCount, 1) Then
+                                strFloor(0) = ma.mh.CadData(LineCount, 1)
+                                strFudodome(0) = ma.mh.CadData(LineCount, 2)
+                                strFudodome(1) = ma.mh.CadData(LineCount, 4)
                             End If
-                            If jik(1) < ma.mh.CadData(LineCount, 1) Then
-                                jik(1) = ma.mh.CadData(LineCount, 1)
-                                jil(2) = ma.mh.CadData(LineCount, 2)
-                                jil(3) = ma.mh.CadData(LineCount, 4)
+                            If strFloor(1) < ma.mh.CadData(LineCount, 1) Then
+                                strFloor(1) = ma.mh.CadData(LineCount, 1)
+                                strFudodome(2) = ma.mh.CadData(LineCount, 2)
+                                strFudodome(3) = ma.mh.CadData(LineCount, 4)
                             End If
                         End If
                     ElseIf ma.mh.CadData(LineCount, 0) = 14 And ma.mh.CadData(okiba, 6) = 1 And ma.mh.CadData(LineCount, 9) = ma.mh.CadData(okiba, 9) Then
                         ' Other lines in the section only widen the Y range. Their spans are not
-                        ' stored, so jik(0) to jik(3) may not match the new extremes.
-                        If jil(0) > ma.mh.CadData(LineCount, 2) Then
-                            jil(0) = ma.mh.CadData(LineCount, 2)
+                        ' stored, so strFloor(0) to strFloor(3) may not match the new extremes.
+                        If strFudodome(0) > ma.mh.CadData(LineCount, 2) Then
+                            strFudodome(0) = ma.mh.CadData(LineCount, 2)
                         End If
-                        If jil(1) < ma.mh.CadData(LineCount, 2) Then
-                            jil(1) = ma.mh.CadData(LineCount, 2)
+                        If strFudodome(1) < ma.mh.CadData(LineCount, 2) Then
+                            strFudodome(1) = ma.mh.CadData(LineCount, 2)
                         End If
                     ElseIf ma.mh.CadData(LineCount, 0) = 14 And ma.mh.CadData(okiba, 6) = 2 And ma.mh.CadData(LineCount, 9) = ma.mh.CadData(okiba, 9) Then
-                        If jik(0) > ma.mh.CadData(LineCount, 1) Then
-                            jik(0) = ma.mh.CadData(LineCount, 1)
+                        If strFloor(0) > ma.mh.CadData(LineCount, 1) Then
+                            strFloor(0) = ma.mh.CadData(LineCount, 1)
                         End If
-                        If jik(1) < ma.mh.CadData(LineCount, 1) Then
-                            jik(1) = ma.mh.CadData(LineCount, 1)
+                        If strFloor(1) < ma.mh.CadData(LineCount, 1) Then
+                            strFloor(1) = ma.mh.CadData(LineCount, 1)
                         End If
                     End If
 				Next LineCount
@@ -146,67 +146,67 @@ Partial Public Class SetugoKekka
 				w = 0
 				lc2 = 0
                 For LineCount = 1 To ma.mh.LineCount
-                    ' A second line at the minimum Y with a different X span goes into jik(4) and
-                    ' jik(5). Reaching the stored extreme line ends the whole scan, so only lines
+                    ' A second line at the minimum Y with a different X span goes into strFloor(4) and
+                    ' strFloor(5). Reaching the stored extreme line ends the whole scan, so only lines
                     ' before it can fill these entries.
-                    If ma.mh.CadData(LineCount, 0) = 14 And ma.mh.CadData(okiba, 6) = 1 And ma.mh.CadData(LineCount, 9) = ma.mh.CadData(okiba, 9) And ma.mh.CadData(LineCount, 2) = ma.mh.CadData(LineCount, 4) And ma.mh.CadData(LineCount, 2) = jil(0) Then
-                        If jik(0) = ma.mh.CadData(LineCount, 1) And jik(1) = ma.mh.CadData(LineCount, 3) Then
+                    If ma.mh.CadData(LineCount, 0) = 14 And ma.mh.CadData(okiba, 6) = 1 And ma.mh.CadData(LineCount, 9) = ma.mh.CadData(okiba, 9) And ma.mh.CadData(LineCount, 2) = ma.mh.CadData(LineCount, 4) And ma.mh.CadData(LineCount, 2) = strFudodome(0) Then
+                        If strFloor(0) = ma.mh.CadData(LineCount, 1) And strFloor(1) = ma.mh.CadData(LineCount, 3) Then
                             Exit For
                         Else
                             If w = 0 Then
                                 w = 1
-                                jik(4) = ma.mh.CadData(LineCount, 1)
-                                jik(5) = ma.mh.CadData(LineCount, 3)
+                                strFloor(4) = ma.mh.CadData(LineCount, 1)
+                                strFloor(5) = ma.mh.CadData(LineCount, 3)
                             End If
                         End If
-                    ElseIf ma.mh.CadData(LineCount, 0) = 14 And ma.mh.CadData(okiba, 6) = 1 And ma.mh.CadData(LineCount, 9) = ma.mh.CadData(okiba, 9) And ma.mh.CadData(LineCount, 2) = ma.mh.CadData(LineCount, 4) And ma.mh.CadData(LineCount, 2) = jil(1) Then
-                        If jik(2) = ma.mh.CadData(LineCount, 1) And jik(3) = ma.mh.CadData(LineCount, 3) Then
+                    ElseIf ma.mh.CadData(LineCount, 0) = 14 And ma.mh.CadData(okiba, 6) = 1 And ma.mh.CadData(LineCount, 9) = ma.mh.CadData(okiba, 9) And ma.mh.CadData(LineCount, 2) = ma.mh.CadData(LineCount, 4) And ma.mh.CadData(LineCount, 2) = strFudodome(1) Then
+                        If strFloor(2) = ma.mh.CadData(LineCount, 1) And strFloor(3) = ma.mh.CadData(LineCount, 3) Then
                             Exit For
                         Else
                             If lc2 = 0 Then
                                 lc2 = 1
-                                jik(6) = ma.mh.CadData(LineCount, 1)
-                                jik(7) = ma.mh.CadData(LineCount, 3)
+                                strFloor(6) = ma.mh.CadData(LineCount, 1)
+                                strFloor(7) = ma.mh.CadData(LineCount, 3)
                             End If
                         End If
                     End If
                     ' This is a separate If, not an ElseIf, so the same line is also tested for
                     ' direction 2.
-                    If ma.mh.CadData(LineCount, 0) = 14 And ma.mh.CadData(okiba, 6) = 2 And ma.mh.CadData(LineCount, 9) = ma.mh.CadData(okiba, 9) And ma.mh.CadData(LineCount, 1) = ma.mh.CadData(LineCount, 3) And ma.mh.CadData(LineCount, 1) = jik(0) Then
-                        If jil(0) = ma.mh.CadData(LineCount, 2) And jil(1) = ma.mh.CadData(LineCount, 4) Then
+                    If ma.mh.CadData(LineCount, 0) = 14 And ma.mh.CadData(okiba, 6) = 2 And ma.mh.CadData(LineCount, 9) = ma.mh.CadData(okiba, 9) And ma.mh.CadData(LineCount, 1) = ma.mh.CadData(LineCount, 3) And ma.mh.CadData(LineCount, 1) = strFloor(0) Then
+                        If strFudodome(0) = ma.mh.CadData(LineCount, 2) And strFudodome(1) = ma.mh.CadData(LineCount, 4) Then
                             Exit For
                         Else
                             If w = 0 Then
                                 w = 1
-                                jil(4) = ma.mh.CadData(LineCount, 2)
-                                jil(5) = ma.mh.CadData(LineCount, 4)
+                                strFudodome(4) = ma.mh.CadData(LineCount, 2)
+                                strFudodome(5) = ma.mh.CadData(LineCount, 4)
                             End If
                         End If
-                    ElseIf ma.mh.CadData(LineCount, 0) = 14 And ma.mh.CadData(okiba, 6) = 2 And ma.mh.CadData(LineCount, 9) = ma.mh.CadData(okiba, 9) And ma.mh.CadData(LineCount, 1) = ma.mh.CadData(LineCount, 3) And ma.mh.CadData(LineCount, 1) = jik(1) Then
-                        If jil(2) = ma.mh.CadData(LineCount, 2) And jil(3) = ma.mh.CadData(LineCount, 4) Then
+                    ElseIf ma.mh.CadData(LineCount, 0) = 14 And ma.mh.CadData(okiba, 6) = 2 And ma.mh.CadData(LineCount, 9) = ma.mh.CadData(okiba, 9) And ma.mh.CadData(LineCount, 1) = ma.mh.CadData(LineCount, 3) And ma.mh.CadData(LineCount, 1) = strFloor(1) Then
+                        If strFudodome(2) = ma.mh.CadData(LineCount, 2) And strFudodome(3) = ma.mh.CadData(LineCount, 4) Then
                             Exit For
                         Else
                             If lc2 = 0 Then
                                 lc2 = 1
-                                jil(6) = ma.mh.CadData(LineCount, 2)
-                                jil(7) = ma.mh.CadData(LineCount, 4)
+                                strFudodome(6) = ma.mh.CadData(LineCount, 2)
+                                strFudodome(7) = ma.mh.CadData(LineCount, 4)
                             End If
                         End If
                     End If
 				Next LineCount
                 If ma.mh.CadData(okiba, 6) = 1 Then
-                    If jil(0) < jil(1) Then
-                        ' The band sits inside the outer wall lines by SakuzuGosa + 10. With jil 0
+                    If strFudodome(0) < strFudodome(1) Then
+                        ' The band sits inside the outer wall lines by SakuzuGosa + 10. With strFudodome 0
                         ' and 3000 and SakuzuGosa 5, YWidth3 is 2985 and 15.
-                        ma.mh.YWidth3(0) = jil(1) - ma.mh.SakuzuGosa - 10
-                        ma.mh.YWidth3(1) = jil(1) - ma.mh.SakuzuGosa - 10
-                        ma.mh.YWidth3(2) = jil(0) + ma.mh.SakuzuGosa + 10
-                        ma.mh.YWidth3(3) = jil(0) + ma.mh.SakuzuGosa + 10
+                        ma.mh.YWidth3(0) = strFudodome(1) - ma.mh.SakuzuGosa - 10
+                        ma.mh.YWidth3(1) = strFudodome(1) - ma.mh.SakuzuGosa - 10
+                        ma.mh.YWidth3(2) = strFudodome(0) + ma.mh.SakuzuGosa + 10
+                        ma.mh.YWidth3(3) = strFudodome(0) + ma.mh.SakuzuGosa + 10
                     Else
-                        ma.mh.YWidth3(0) = jil(0) - ma.mh.SakuzuGosa - 10
-                        ma.mh.YWidth3(1) = jil(0) - ma.mh.SakuzuGosa - 10
-                        ma.mh.YWidth3(2) = jil(1) + ma.mh.SakuzuGosa + 10
-                        ma.mh.YWidth3(3) = jil(1) + ma.mh.SakuzuGosa + 10
+                        ma.mh.YWidth3(0) = strFudodome(0) - ma.mh.SakuzuGosa - 10
+                        ma.mh.YWidth3(1) = strFudodome(0) - ma.mh.SakuzuGosa - 10
+                        ma.mh.YWidth3(2) = strFudodome(1) + ma.mh.SakuzuGosa + 10
+                        ma.mh.YWidth3(3) = strFudodome(1) + ma.mh.SakuzuGosa + 10
                     End If
                     ' An X band of plus or minus 100000 leaves that axis unbounded.
                     ma.mh.XWidth3(0) = -100000
@@ -260,17 +260,17 @@ Partial Public Class SetugoKekka
                     If Math.Abs(ma.mh.XWidth1(6) - ma.mh.XWidth1(7)) > 0 Then
                     End If
                 ElseIf ma.mh.CadData(okiba, 6) = 2 Then
-                    ' With jik 0 and 4000 and SakuzuGosa 5, XWidth3 is 15 and 3985.
-                    If jik(0) < jik(1) Then
-                        ma.mh.XWidth3(0) = jik(0) + ma.mh.SakuzuGosa + 10
-                        ma.mh.XWidth3(1) = jik(0) + ma.mh.SakuzuGosa + 10
-                        ma.mh.XWidth3(2) = jik(1) - ma.mh.SakuzuGosa - 10
-                        ma.mh.XWidth3(3) = jik(1) - ma.mh.SakuzuGosa - 10
+                    ' With strFloor 0 and 4000 and SakuzuGosa 5, XWidth3 is 15 and 3985.
+                    If strFloor(0) < strFloor(1) Then
+                        ma.mh.XWidth3(0) = strFloor(0) + ma.mh.SakuzuGosa + 10
+                        ma.mh.XWidth3(1) = strFloor(0) + ma.mh.SakuzuGosa + 10
+                        ma.mh.XWidth3(2) = strFloor(1) - ma.mh.SakuzuGosa - 10
+                        ma.mh.XWidth3(3) = strFloor(1) - ma.mh.SakuzuGosa - 10
                     Else
-                        ma.mh.XWidth3(0) = jik(1) + ma.mh.SakuzuGosa + 10
-                        ma.mh.XWidth3(1) = jik(1) + ma.mh.SakuzuGosa + 10
-                        ma.mh.XWidth3(2) = jik(0) - ma.mh.SakuzuGosa - 10
-                        ma.mh.XWidth3(3) = jik(0) - ma.mh.SakuzuGosa - 10
+                        ma.mh.XWidth3(0) = strFloor(1) + ma.mh.SakuzuGosa + 10
+                        ma.mh.XWidth3(1) = strFloor(1) + ma.mh.SakuzuGosa + 10
+                        ma.mh.XWidth3(2) = strFloor(0) - ma.mh.SakuzuGosa - 10
+                        ma.mh.XWidth3(3) = strFloor(0) - ma.mh.SakuzuGosa - 10
                     End If
                     ma.mh.YWidth3(0) = -100000
                     ma.mh.YWidth3(1) = 100000

@@ -71,7 +71,7 @@ Partial Public Class SetugoKekka
             Button２階からの補正.Top = 63
             Cursor.Current = Cursors.WaitCursor
             ' The heavy calculation runs only while SetugoKekkaKeisanCHK is False. It is set True
-            ' further down, so later openings reuse the tables. jje records False when recomputed
+            ' further down, so later openings reuse the tables. bolCopy records False when recomputed
             ' and True when reused.
             If mh.SetugoKekkaKeisanCHK = False Then
                 Dim j, k As Integer
@@ -104,19 +104,19 @@ Partial Public Class SetugoKekka
                 maincad.Label進捗.Text = ml.mau()
                 maincad.ProgressBar進捗.Value = 40
                 Application.DoEvents()
-                隅柱倍率を決める()
+                m()
                 maincad.Label進捗.Text = ml.mav()
                 maincad.ProgressBar進捗.Value = 60
                 Application.DoEvents()
-                壁倍率の算定()
+                NanameSetugoKeisan()
                 maincad.Label進捗.Text = ml.tqj()
                 maincad.ProgressBar進捗.Value = 80
                 Application.DoEvents()
-                部材人力経路探索()
+                ItiranHyoSakusei()
                 maincad.ProgressBar進捗.Value = 100
-                jje = False
+                bolCopy = False
             Else
-                jje = True
+                bolCopy = True
             End If
 
             ' Fewer than 16 columns keep a fixed 780. Otherwise 40 per column plus margins: 20
@@ -378,7 +378,7 @@ Partial Public Class SetugoKekka
                     End If
                     Radio胴差柱.Enabled = False
                 End If
-                床倍率の結果を表示する()
+                建具表詳細()
                 ' Exits here so the Radio床倍率 disable further down does not apply on this path.
                 Exit Sub
             End If
@@ -442,7 +442,7 @@ Partial Public Class SetugoKekka
             GroupBox16.Visible = False
             GroupBox1.Visible = False
 
-            筋交い計算書を作成する()
+            jjs()
             PictureBox1.Select()
         ElseIf mh.KekkaFormChk = 3 Then
 
@@ -457,7 +457,7 @@ Partial Public Class SetugoKekka
             GroupBox16.Visible = False
             GroupBox1.Visible = False
 
-            柱の軸組図作成()
+            jjt()
             PictureBox1.Select()
 
         ElseIf mh.KekkaFormChk = 10 Then
@@ -488,8 +488,8 @@ Partial Public Class SetugoKekka
             ' 1 from the top.
             Panel1.HorizontalScroll.Value = 0
             Panel1.VerticalScroll.Value = 0
-            PreviewPage = 1
-            筋交い計算書を作成する10()
+            jjk = 1
+            jjx()
             ' The two paging buttons are enabled together, only when there are more than 20 items.
             If ListBox4.Items.Count <= 20 Then
                 Button前頁.Enabled = False
@@ -500,7 +500,7 @@ Partial Public Class SetugoKekka
             End If
             Panel1.AutoScrollPosition = New Point(0, 0)
 
-            プレビュー用のPicture()
+            jjw()
 
 
             ' Storey buttons are enabled by storey count first. Then any storey with zero

@@ -110,10 +110,10 @@ Partial Public Class SetugoKekka
         maincad.ToolStrip斜め軸組.Image = My.Resources.Njiku1
 
         If mh.KekkaFormChk = 0 Then
-            ' Only when jje is False are the hardware plan display menus reset: plain hardware
+            ' Only when bolCopy is False are the hardware plan display menus reset: plain hardware
             ' display is checked (KanaHyojiCHK 1, SetugoHeimenChk 0) and all three display menus
             ' and the quantity list menu are enabled.
-            If jje = False Then
+            If bolCopy = False Then
                 mh.KanaHyojiCHK = 1
                 mh.SetugoHeimenChk = 0
                 maincad.金物平面表示ToolStripMenuItem.Checked = True

@@ -75,7 +75,7 @@ Partial Public Class SetugoKekka
                     End If
 
             End Select
-            jju()
+            建具表詳細()
         End If
         PictureBox1.Select()
     End Sub
@@ -107,7 +107,7 @@ Partial Public Class SetugoKekka
                 Radio胴差柱.FlatStyle = FlatStyle.Popup
                 KabeBaiHyoji = 3
         End Select
-        jju()
+        建具表詳細()
         PictureBox1.Select()
     End Sub
 

@@ -1,7 +1,7 @@
 Partial Public Class SetugoKekka
     Inherits System.Windows.Forms.Form
 
-    Private Sub I()
+    Private Sub 筋交い倍率を決める()
         Dim xhanni As Integer
         Dim setugoari As Integer
         Dim yhanni As Integer

@@ -3,7 +3,7 @@ Partial Public Class SetugoKekka
 
 
     '縦ラインセット
-    Private Sub o()
+    Private Sub 通し柱倍率を決める()
         Dim i, j, k As Integer
         Dim NendoM1, NendoM2 As Object
         Dim Setugo As String = ""
@@ -54,9 +54,9 @@ Loop2:
 
         'ソートされた接合部と耐力壁を対応させる
         mh.WidthSantei()
-        Call WidthSyukusyouN()
+        Call N()
 
-        Call WidthSyukusyouI()
+        Call SetugoKeisanAll()
 
         If ListBox2.Items.Count < 51 Then
             NendoM2 = ListBox2.Items.Count - 1

@@ -63,8 +63,8 @@ TuriChk1:
         Next ii
 
         mh.WidthSantei()
-        o()
-        I()
+        KenkokuSetugo()
+        SetugoKeisanAll()
 
         Dim Max1 As Object
         Dim Max2 As Object

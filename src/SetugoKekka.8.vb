@@ -56,7 +56,7 @@ Partial Public Class SetugoKekka
 
             ma.mh.NTori = n
             Call SinDanenKettei()
-            Call KenkokuSetugoKeisan()
+            Call SetugoKeisanAll()
 
             For pcount = 1 To ma.mh.KenkokuSetugoCount
 
