@@ -205,7 +205,7 @@ Partial Public Class SankozuSansyo
 
 #Region "Radio"
 
-    Private Sub Radio計算_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Radio計算_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Radio一般計算.CheckedChanged, Radio性能表示計算.CheckedChanged
 
         Radio一般計算.FlatStyle = FlatStyle.Standard
         Radio性能表示計算.FlatStyle = FlatStyle.Standard

@@ -6,12 +6,12 @@ Partial Public Class SankozuSansyo
 
     Private SansyoKaiNO As Object
 
-    Private Sub Radio１階_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Radio１階_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio１階.CheckedChanged, Radio２階.CheckedChanged, Radio３階.CheckedChanged
         Radio１階.FlatStyle = System.Windows.Forms.FlatStyle.Standard
         Radio２階.FlatStyle = System.Windows.Forms.FlatStyle.Standard
         Radio３階.FlatStyle = System.Windows.Forms.FlatStyle.Standard
 
-        Select Case sender.TagNo()
+        Select Case sender.Tag()
             Case 0
                 '１階が選択された時
                 If Radio１階.Checked = False Then Exit Sub
@@ -26,11 +26,11 @@ Partial Public Class SankozuSansyo
                 Radio３階.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         End Select
 
-        ' When results are not shown, the floor number is stored 1-based, so TagNo 0 is stored as
+        ' When results are not shown, the floor number is stored 1-based, so Tag 0 is stored as
         ' 1.
         If SetugoKekkaHyoji = 1 Then
 
-            If sender.TagNo() = 0 Then
+            If sender.Tag() = 0 Then
                 '１階の場合
                 LabelＸ直下率.Text = ml.mjh
                 LabelＹ直下率.Text = ml.mjh
@@ -41,26 +41,26 @@ Partial Public Class SankozuSansyo
                 Label柱直下率判定.Text = ""
             Else
 
-                LabelＸ直下率.Text = Format(TyokaKabeRituX(sender.TagNo()), ml.kfa)
-                LabelＹ直下率.Text = Format(TyokaKabeRituY(sender.TagNo()), ml.kfa)
+                LabelＸ直下率.Text = Format(TyokaKabeRituX(sender.Tag()), ml.kfa)
+                LabelＹ直下率.Text = Format(TyokaKabeRituY(sender.Tag()), ml.kfa)
 
                 ' The thresholds are 0.6 or more for Up, 0.5 for Middle, 0.4 for Low, and anything
                 ' lower for NG. For example, 0.55 gives Middle.
-                If TyokaKabeRituX(sender.TagNo()) >= 0.6 Then
+                If TyokaKabeRituX(sender.Tag()) >= 0.6 Then
                     LabelＸ直下率判定.Text = ml.Strings_Up()
-                ElseIf TyokaKabeRituX(sender.TagNo()) >= 0.5 Then
+                ElseIf TyokaKabeRituX(sender.Tag()) >= 0.5 Then
                     LabelＸ直下率判定.Text = ml.Strings_Middle()
-                ElseIf TyokaKabeRituX(sender.TagNo()) >= 0.4 Then
+                ElseIf TyokaKabeRituX(sender.Tag()) >= 0.4 Then
                     LabelＸ直下率判定.Text = ml.Strings_Low()
                 Else
                     LabelＸ直下率判定.Text = ml.Strings_NG()
                 End If
 
-                If TyokaKabeRituY(sender.TagNo()) >= 0.6 Then
+                If TyokaKabeRituY(sender.Tag()) >= 0.6 Then
                     LabelＹ直下率判定.Text = ml.Strings_Up()
-                ElseIf TyokaKabeRituY(sender.TagNo()) >= 0.5 Then
+                ElseIf TyokaKabeRituY(sender.Tag()) >= 0.5 Then
                     LabelＹ直下率判定.Text = ml.Strings_Middle()
-                ElseIf TyokaKabeRituY(sender.TagNo()) >= 0.4 Then
+                ElseIf TyokaKabeRituY(sender.Tag()) >= 0.4 Then
                     LabelＹ直下率判定.Text = ml.Strings_Low()
                 Else
                     LabelＹ直下率判定.Text = ml.Strings_NG()
@@ -68,12 +68,12 @@ Partial Public Class SankozuSansyo
 
                 '軸組工法の時
                 If My.Forms.maincad.Radio軸組工法.Checked Then
-                    Label柱直下率.Text = Format(TyokaHasiraRitu(sender.TagNo()), ml.kfa)
-                    If TyokaHasiraRitu(sender.TagNo()) >= 0.6 Then
+                    Label柱直下率.Text = Format(TyokaHasiraRitu(sender.Tag()), ml.kfa)
+                    If TyokaHasiraRitu(sender.Tag()) >= 0.6 Then
                         Label柱直下率判定.Text = ml.Strings_Up()
-                    ElseIf TyokaHasiraRitu(sender.TagNo()) >= 0.5 Then
+                    ElseIf TyokaHasiraRitu(sender.Tag()) >= 0.5 Then
                         Label柱直下率判定.Text = ml.Strings_Middle()
-                    ElseIf TyokaHasiraRitu(sender.TagNo()) >= 0.4 Then
+                    ElseIf TyokaHasiraRitu(sender.Tag()) >= 0.4 Then
                         Label柱直下率判定.Text = ml.Strings_Low()
                     Else
                         Label柱直下率判定.Text = ml.Strings_NG()
@@ -85,17 +85,17 @@ Partial Public Class SankozuSansyo
 
             End If
 
-            ' The corner arrays are indexed by floor number (TagNo + 1), while the ratio arrays
-            ' use TagNo itself. The labels show counts, not ratios.
-            Label隅両率.Text = SumiKadoKasyo0(sender.TagNo() + 1)
-            Label隅片率.Text = SumiKadoKasyo1(sender.TagNo() + 1)
+            ' The corner arrays are indexed by floor number (Tag + 1), while the ratio arrays
+            ' use Tag itself. The labels show counts, not ratios.
+            Label隅両率.Text = SumiKadoKasyo0(sender.Tag() + 1)
+            Label隅片率.Text = SumiKadoKasyo1(sender.Tag() + 1)
 
             ' For this count, 0 gives Up, 1 Middle, 2 Low, and 3 or more NG.
-            If SumiKadoKasyo0(sender.TagNo() + 1) = 0 Then
+            If SumiKadoKasyo0(sender.Tag() + 1) = 0 Then
                 Label隅両率判定.Text = ml.Strings_Up()
-            ElseIf SumiKadoKasyo0(sender.TagNo() + 1) = 1 Then
+            ElseIf SumiKadoKasyo0(sender.Tag() + 1) = 1 Then
                 Label隅両率判定.Text = ml.Strings_Middle()
-            ElseIf SumiKadoKasyo0(sender.TagNo() + 1) = 2 Then
+            ElseIf SumiKadoKasyo0(sender.Tag() + 1) = 2 Then
                 Label隅両率判定.Text = ml.Strings_Low()
             Else
                 Label隅両率判定.Text = ml.Strings_NG()
@@ -103,19 +103,19 @@ Partial Public Class SankozuSansyo
 
             ' This count is graded more loosely: 0 gives Up, 1 or 2 Middle, 3 Low, and 4 or more
             ' NG.
-            If SumiKadoKasyo1(sender.TagNo() + 1) = 0 Then
+            If SumiKadoKasyo1(sender.Tag() + 1) = 0 Then
                 Label隅片率判定.Text = ml.Strings_Up()
-            ElseIf SumiKadoKasyo1(sender.TagNo() + 1) <= 2 Then
+            ElseIf SumiKadoKasyo1(sender.Tag() + 1) <= 2 Then
                 Label隅片率判定.Text = ml.Strings_Middle()
-            ElseIf SumiKadoKasyo1(sender.TagNo() + 1) = 3 Then
+            ElseIf SumiKadoKasyo1(sender.Tag() + 1) = 3 Then
                 Label隅片率判定.Text = ml.Strings_Low()
             Else
                 Label隅片率判定.Text = ml.Strings_NG()
             End If
 
         Else
-            SansyoKaiNO = sender.TagNo() + 1
-            LabelSankozuSansyoClick()
+            jfa = sender.Tag() + 1
+            DataGrid_setup()
         End If
 
     End Sub
@@ -212,7 +212,7 @@ ErrIPPAN:
 
     End Sub
 
-    Private Sub ButtonKirikae_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonKirikae_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button設定.Click
         Dim ArrCount2 As Integer
         Dim ArrCount As Integer
         Dim BunmenNO As Integer = 0
@@ -314,7 +314,7 @@ ErrIPPAN:
 
     End Sub
 
-    Private Sub CANCELBUTTON_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CANCELBUTTON_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button戻る.Click
 
         Me.Close()
 

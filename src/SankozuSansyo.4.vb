@@ -128,7 +128,7 @@ Partial Public Class SankozuSansyo
     ''' <summary>
     ''' Keeps this window above other windows while the checkbox is ticked.
     ''' </summary>
-    Private Sub bo(ByVal aa As System.Object, ByVal ab As System.EventArgs)
+    Private Sub bo(ByVal aa As System.Object, ByVal ab As System.EventArgs) Handles Check最前面.CheckedChanged
         If Check最前面.Checked = True Then
             Me.TopMost = True
         Else
@@ -136,13 +136,13 @@ Partial Public Class SankozuSansyo
         End If
     End Sub
     'widthの変更を許可しない
-    Private Sub jfb(ByVal aa As Object, ByVal ab As System.Windows.Forms.ColumnWidthChangingEventArgs)
+    Private Sub jfb(ByVal aa As Object, ByVal ab As System.Windows.Forms.ColumnWidthChangingEventArgs) Handles ListView1.ColumnWidthChanging
         'widthの変更を許可しない
         ab.NewWidth = ListView1.Columns(ab.ColumnIndex).Width
         ab.Cancel = True
     End Sub
     'widthの変更を許可しない
-    Private Sub jfd(ByVal aa As Object, ByVal ab As System.Windows.Forms.ColumnWidthChangingEventArgs)
+    Private Sub jfd(ByVal aa As Object, ByVal ab As System.Windows.Forms.ColumnWidthChangingEventArgs) Handles ListView3.ColumnWidthChanging
         'widthの変更を許可しない
         ab.NewWidth = ListView3.Columns(ab.ColumnIndex).Width
         ab.Cancel = True
@@ -151,7 +151,7 @@ Partial Public Class SankozuSansyo
     ''' Maps the chosen row of ListView3 to a floor spec number (SuiheiyukaNo) and a value
     ''' (SuiheiyukaNo2), then shows both.
     ''' </summary>
-    Private Sub bO1(ByVal aa As System.Object, ByVal ab As System.EventArgs)
+    Private Sub bO1(ByVal aa As System.Object, ByVal ab As System.EventArgs) Handles ListView3.SelectedIndexChanged
         Dim gg As Integer
         gg = 0
         ' Only the last selected index counts. With nothing selected, gg stays 0 and the first row

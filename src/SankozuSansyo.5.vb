@@ -20,7 +20,7 @@ Partial Public Class SankozuSansyo
 
         ' Both buttons share this handler. Only the Case 1 branch does any work. Close() at the
         ' end runs for either button unless an Exit Sub returns first.
-        Select Case sender.Name
+        Select Case sender.Tag
             Case 1              '早見表
                 ' -1 means no row is selected. The selection is later used as an offset into the
                 ' table, so it must be 0 or more.

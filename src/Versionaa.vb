@@ -12,7 +12,7 @@ Public Class Versionaa
         '新規作成時
         Dim CADname As String = ""
         'バージョン名
-        Me.Labelバージョン.Text = VERSION & VERSIONSUB
+        Me.Labelバージョン.Text = mh.VERSION & VERSIONSUB
 
         'Versionaa 開いてる時は
         VersionFormChk = True
