@@ -4,7 +4,7 @@ Imports ma
 Partial Public Class keisan_kekka
     Inherits System.Windows.Forms.Form
 
-    Private kaidan As Integer, repdan As Integer, kakudan2 As Integer, csk As Integer
+    Private kaidan As Integer, repdan As Integer, kakudan2 As Integer
 
     ''' <summary>
     ''' This handles all three floor radio buttons. A property named by ml.kff is read from the
@@ -300,9 +300,9 @@ Partial Public Class keisan_kekka
         ' shown. When 性能表示 is True, the Seino amounts are used, ListView4 and ListView5 are left
         ' empty, and the eccentricity labels are blanked.
         If 性能表示 = False Then
-            ' csk is set to the 1-based floor number before call05 in both branches.
-            csk = kai + 1
-            call05()
+            ' cxm is set to the 1-based floor number before hyoujikanuri in both branches.
+            cxm = kai + 1
+            hyoujikanuri()
 
             'Xの表示
             If kai < 3 Then
@@ -605,8 +605,8 @@ Partial Public Class keisan_kekka
             End If
         Else
 
-            csk = kai + 1
-            call05()
+            cxm = kai + 1
+            hyoujikanuri()
 
             'Xの表示
             If kai < 2 Then
