@@ -77,7 +77,61 @@ Namespace Global.ma
         Public Function div() As String
             Return String.Empty
         End Function
+        Public Function ErM470() As String
+            Return String.Empty
+        End Function
+        Public Function ErM471() As String
+            Return String.Empty
+        End Function
+        Public Function ErM472() As String
+            Return String.Empty
+        End Function
+        Public Function ErM473() As String
+            Return String.Empty
+        End Function
+        Public Function ErM474() As String
+            Return String.Empty
+        End Function
+        Public Function ErM475() As String
+            Return String.Empty
+        End Function
+        Public Function ErM476() As String
+            Return String.Empty
+        End Function
+        Public Function ErM477() As String
+            Return String.Empty
+        End Function
+        Public Function ErM478() As String
+            Return String.Empty
+        End Function
+        Public Function ErM479() As String
+            Return String.Empty
+        End Function
+        Public Function ErM47A() As String
+            Return String.Empty
+        End Function
+        Public Function ErM47C() As String
+            Return String.Empty
+        End Function
+        Public Function ErT530() As String
+            Return String.Empty
+        End Function
+        Public Function ErT601() As String
+            Return String.Empty
+        End Function
+        Public Function ErT910() As String
+            Return String.Empty
+        End Function
         Public Function ExcludeLabel() As String
+            Return String.Empty
+        End Function
+        Public Function F24() As String
+            Return String.Empty
+        End Function
+        Public Function F25() As String
+            Return String.Empty
+        End Function
+        Public Function F26() As String
             Return String.Empty
         End Function
         Public Function Font() As String
@@ -101,6 +155,63 @@ Namespace Global.ma
         Public Function GetFontName() As String
             Return String.Empty
         End Function
+        Public Function GetGothic() As String
+            Return String.Empty
+        End Function
+        Public Function gkj15() As String
+            Return String.Empty
+        End Function
+        Public Function gkj16() As String
+            Return String.Empty
+        End Function
+        Public Function gkj17() As String
+            Return String.Empty
+        End Function
+        Public Function gkj18() As String
+            Return String.Empty
+        End Function
+        Public Function gkj19() As String
+            Return String.Empty
+        End Function
+        Public Function gkj20() As String
+            Return String.Empty
+        End Function
+        Public Function gkj33() As String
+            Return String.Empty
+        End Function
+        Public Function gkj34() As String
+            Return String.Empty
+        End Function
+        Public Function gkj35() As String
+            Return String.Empty
+        End Function
+        Public Function gkj36() As String
+            Return String.Empty
+        End Function
+        Public Function gkj37() As String
+            Return String.Empty
+        End Function
+        Public Function gkj38() As String
+            Return String.Empty
+        End Function
+        Public Function GW4T_SetBack_TyousetuKahiMemo1() As String
+            Return String.Empty
+        End Function
+        Public Function H01() As String
+            Return String.Empty
+        End Function
+        Public Function H02() As String
+            Return String.Empty
+        End Function
+        Public Function H03() As String
+            Return String.Empty
+        End Function
+        Public Function H04() As String
+            Return String.Empty
+        End Function
+        Public Function H05() As String
+            Return String.Empty
+        End Function
         Public Function HanteiMoji() As String
             Return String.Empty
         End Function
@@ -116,10 +227,52 @@ Namespace Global.ma
         Public Function HosoKabe8() As String
             Return String.Empty
         End Function
+        Public Function HSep() As String
+            Return String.Empty
+        End Function
+        Public Function ja1() As String
+            Return String.Empty
+        End Function
+        Public Function ja3() As String
+            Return String.Empty
+        End Function
         Public Function JikumeiNone() As String
             Return String.Empty
         End Function
+        Public Function K_ITHKW_BW() As String
+            Return String.Empty
+        End Function
+        Public Function K_ITHKW_KK() As String
+            Return String.Empty
+        End Function
+        Public Function K_ITHKW_MS() As String
+            Return String.Empty
+        End Function
+        Public Function K_ITHKW_OT() As String
+            Return String.Empty
+        End Function
+        Public Function K_ITHKW_W() As String
+            Return String.Empty
+        End Function
+        Public Function K_ITHKW_WX() As String
+            Return String.Empty
+        End Function
+        Public Function K_ITHKW_X() As String
+            Return String.Empty
+        End Function
+        Public Function K_ITHKW_XY() As String
+            Return String.Empty
+        End Function
+        Public Function K_ITHKW_Y() As String
+            Return String.Empty
+        End Function
+        Public Function K_TUKARITU() As String
+            Return String.Empty
+        End Function
         Public Function KanaKigou() As String
+            Return String.Empty
+        End Function
+        Public Function KekkaShowHyoujiMaru() As String
             Return String.Empty
         End Function
         Public Function kfa() As String
@@ -326,6 +479,9 @@ Namespace Global.ma
         Public Function kjb() As String
             Return String.Empty
         End Function
+        Public Function kjc() As String
+            Return String.Empty
+        End Function
         Public Function kjd() As String
             Return String.Empty
         End Function
@@ -395,16 +551,232 @@ Namespace Global.ma
         Public Function kjz() As String
             Return String.Empty
         End Function
+        Public Function kka() As String
+            Return String.Empty
+        End Function
+        Public Function kkb() As String
+            Return String.Empty
+        End Function
+        Public Function kkc() As String
+            Return String.Empty
+        End Function
         Public Function kkd() As String
             Return String.Empty
         End Function
         Public Function kke() As String
             Return String.Empty
         End Function
+        Public Function kkf() As String
+            Return String.Empty
+        End Function
+        Public Function kkg() As String
+            Return String.Empty
+        End Function
+        Public Function kkh() As String
+            Return String.Empty
+        End Function
+        Public Function kki() As String
+            Return String.Empty
+        End Function
+        Public Function kkj() As String
+            Return String.Empty
+        End Function
+        Public Function kkk() As String
+            Return String.Empty
+        End Function
+        Public Function kkl() As String
+            Return String.Empty
+        End Function
+        Public Function kkm() As String
+            Return String.Empty
+        End Function
+        Public Function kkn() As String
+            Return String.Empty
+        End Function
+        Public Function kko() As String
+            Return String.Empty
+        End Function
+        Public Function kkp() As String
+            Return String.Empty
+        End Function
+        Public Function kkq() As String
+            Return String.Empty
+        End Function
+        Public Function kkr() As String
+            Return String.Empty
+        End Function
+        Public Function kks() As String
+            Return String.Empty
+        End Function
+        Public Function kkt() As String
+            Return String.Empty
+        End Function
+        Public Function kku() As String
+            Return String.Empty
+        End Function
+        Public Function kkv() As String
+            Return String.Empty
+        End Function
+        Public Function kkw() As String
+            Return String.Empty
+        End Function
+        Public Function kkx() As String
+            Return String.Empty
+        End Function
+        Public Function kky() As String
+            Return String.Empty
+        End Function
+        Public Function kkz() As String
+            Return String.Empty
+        End Function
+        Public Function kla() As String
+            Return String.Empty
+        End Function
+        Public Function klb() As String
+            Return String.Empty
+        End Function
+        Public Function klc() As String
+            Return String.Empty
+        End Function
+        Public Function kld() As String
+            Return String.Empty
+        End Function
+        Public Function kle() As String
+            Return String.Empty
+        End Function
+        Public Function klf() As String
+            Return String.Empty
+        End Function
+        Public Function klg() As String
+            Return String.Empty
+        End Function
+        Public Function klh() As String
+            Return String.Empty
+        End Function
+        Public Function kli() As String
+            Return String.Empty
+        End Function
+        Public Function klj() As String
+            Return String.Empty
+        End Function
+        Public Function klk() As String
+            Return String.Empty
+        End Function
+        Public Function kll() As String
+            Return String.Empty
+        End Function
+        Public Function klm() As String
+            Return String.Empty
+        End Function
+        Public Function kln() As String
+            Return String.Empty
+        End Function
+        Public Function klo() As String
+            Return String.Empty
+        End Function
+        Public Function klp() As String
+            Return String.Empty
+        End Function
+        Public Function klq() As String
+            Return String.Empty
+        End Function
+        Public Function klr() As String
+            Return String.Empty
+        End Function
+        Public Function kls() As String
+            Return String.Empty
+        End Function
+        Public Function klt() As String
+            Return String.Empty
+        End Function
+        Public Function klu() As String
+            Return String.Empty
+        End Function
+        Public Function klv() As String
+            Return String.Empty
+        End Function
+        Public Function klw() As String
+            Return String.Empty
+        End Function
+        Public Function klx() As String
+            Return String.Empty
+        End Function
         Public Function kly() As String
             Return String.Empty
         End Function
         Public Function klz() As String
+            Return String.Empty
+        End Function
+        Public Function kma() As String
+            Return String.Empty
+        End Function
+        Public Function kmb() As String
+            Return String.Empty
+        End Function
+        Public Function kmc() As String
+            Return String.Empty
+        End Function
+        Public Function kmd() As String
+            Return String.Empty
+        End Function
+        Public Function kme() As String
+            Return String.Empty
+        End Function
+        Public Function kmf() As String
+            Return String.Empty
+        End Function
+        Public Function kmg() As String
+            Return String.Empty
+        End Function
+        Public Function kmh() As String
+            Return String.Empty
+        End Function
+        Public Function kmi() As String
+            Return String.Empty
+        End Function
+        Public Function kmj() As String
+            Return String.Empty
+        End Function
+        Public Function kmk() As String
+            Return String.Empty
+        End Function
+        Public Function kml() As String
+            Return String.Empty
+        End Function
+        Public Function kmm() As String
+            Return String.Empty
+        End Function
+        Public Function kmn() As String
+            Return String.Empty
+        End Function
+        Public Function kmo() As String
+            Return String.Empty
+        End Function
+        Public Function kmp() As String
+            Return String.Empty
+        End Function
+        Public Function kmq() As String
+            Return String.Empty
+        End Function
+        Public Function kmr() As String
+            Return String.Empty
+        End Function
+        Public Function kms() As String
+            Return String.Empty
+        End Function
+        Public Function kmt() As String
+            Return String.Empty
+        End Function
+        Public Function kmu() As String
+            Return String.Empty
+        End Function
+        Public Function kmv() As String
+            Return String.Empty
+        End Function
+        Public Function kmw() As String
+            Return String.Empty
+        End Function
+        Public Function kmx() As String
             Return String.Empty
         End Function
         Public Function kmz() As String
@@ -437,6 +809,30 @@ Namespace Global.ma
         Public Function kpi() As String
             Return String.Empty
         End Function
+        Public Function kpr() As String
+            Return String.Empty
+        End Function
+        Public Function kpu() As String
+            Return String.Empty
+        End Function
+        Public Function kpx() As String
+            Return String.Empty
+        End Function
+        Public Function kqa() As String
+            Return String.Empty
+        End Function
+        Public Function kqd() As String
+            Return String.Empty
+        End Function
+        Public Function kqg() As String
+            Return String.Empty
+        End Function
+        Public Function kqj() As String
+            Return String.Empty
+        End Function
+        Public Function kqm() As String
+            Return String.Empty
+        End Function
         Public Function kqp() As String
             Return String.Empty
         End Function
@@ -444,6 +840,9 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function kro() As String
+            Return String.Empty
+        End Function
+        Public Function KS032() As String
             Return String.Empty
         End Function
         Public Function ksa() As String
@@ -477,6 +876,9 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function kvu() As String
+            Return String.Empty
+        End Function
+        Public Function kvw() As String
             Return String.Empty
         End Function
         Public Function kwt() As String
@@ -899,6 +1301,9 @@ Namespace Global.ma
         Public Function LOCALFLENAME() As String
             Return String.Empty
         End Function
+        Public Function lod() As String
+            Return String.Empty
+        End Function
         Public Function lof() As String
             Return String.Empty
         End Function
@@ -936,6 +1341,9 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function loz() As String
+            Return String.Empty
+        End Function
+        Public Function lpa() As String
             Return String.Empty
         End Function
         Public Function lpb() As String
@@ -1002,6 +1410,15 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function lpw() As String
+            Return String.Empty
+        End Function
+        Public Function lpx() As String
+            Return String.Empty
+        End Function
+        Public Function lpy() As String
+            Return String.Empty
+        End Function
+        Public Function lpz() As String
             Return String.Empty
         End Function
         Public Function lqa() As String
@@ -1718,6 +2135,18 @@ Namespace Global.ma
         Public Function mef() As String
             Return String.Empty
         End Function
+        Public Function Message1() As String
+            Return String.Empty
+        End Function
+        Public Function Message2() As String
+            Return String.Empty
+        End Function
+        Public Function Message5() As String
+            Return String.Empty
+        End Function
+        Public Function Message6() As String
+            Return String.Empty
+        End Function
         Public Function MessageTitle() As String
             Return String.Empty
         End Function
@@ -1799,6 +2228,33 @@ Namespace Global.ma
         Public Function mjo() As String
             Return String.Empty
         End Function
+        Public Function mjp() As String
+            Return String.Empty
+        End Function
+        Public Function mjq() As String
+            Return String.Empty
+        End Function
+        Public Function mjr() As String
+            Return String.Empty
+        End Function
+        Public Function mjs() As String
+            Return String.Empty
+        End Function
+        Public Function mjt() As String
+            Return String.Empty
+        End Function
+        Public Function mju() As String
+            Return String.Empty
+        End Function
+        Public Function mjv() As String
+            Return String.Empty
+        End Function
+        Public Function mjw() As String
+            Return String.Empty
+        End Function
+        Public Function mjx() As String
+            Return String.Empty
+        End Function
         Public Function mjy() As String
             Return String.Empty
         End Function
@@ -1817,10 +2273,19 @@ Namespace Global.ma
         Public Function mkd() As String
             Return String.Empty
         End Function
+        Public Function mke() As String
+            Return String.Empty
+        End Function
         Public Function mkf() As String
             Return String.Empty
         End Function
+        Public Function mkg() As String
+            Return String.Empty
+        End Function
         Public Function mkh() As String
+            Return String.Empty
+        End Function
+        Public Function mki() As String
             Return String.Empty
         End Function
         Public Function mkj() As String
@@ -1853,6 +2318,27 @@ Namespace Global.ma
         Public Function mks() As String
             Return String.Empty
         End Function
+        Public Function mkt() As String
+            Return String.Empty
+        End Function
+        Public Function mku() As String
+            Return String.Empty
+        End Function
+        Public Function mkv() As String
+            Return String.Empty
+        End Function
+        Public Function mkw() As String
+            Return String.Empty
+        End Function
+        Public Function mkx() As String
+            Return String.Empty
+        End Function
+        Public Function mky() As String
+            Return String.Empty
+        End Function
+        Public Function mkz() As String
+            Return String.Empty
+        End Function
         Public Function mla() As String
             Return String.Empty
         End Function
@@ -1863,6 +2349,54 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function mld() As String
+            Return String.Empty
+        End Function
+        Public Function mle() As String
+            Return String.Empty
+        End Function
+        Public Function mlf() As String
+            Return String.Empty
+        End Function
+        Public Function mlg() As String
+            Return String.Empty
+        End Function
+        Public Function mlh() As String
+            Return String.Empty
+        End Function
+        Public Function mli() As String
+            Return String.Empty
+        End Function
+        Public Function mlj() As String
+            Return String.Empty
+        End Function
+        Public Function mlk() As String
+            Return String.Empty
+        End Function
+        Public Function mll() As String
+            Return String.Empty
+        End Function
+        Public Function mlm() As String
+            Return String.Empty
+        End Function
+        Public Function mln() As String
+            Return String.Empty
+        End Function
+        Public Function mlo() As String
+            Return String.Empty
+        End Function
+        Public Function mlp() As String
+            Return String.Empty
+        End Function
+        Public Function mlq() As String
+            Return String.Empty
+        End Function
+        Public Function mlr() As String
+            Return String.Empty
+        End Function
+        Public Function mls() As String
+            Return String.Empty
+        End Function
+        Public Function mlt() As String
             Return String.Empty
         End Function
         Public Function mlu() As String
@@ -1887,6 +2421,45 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function mmb() As String
+            Return String.Empty
+        End Function
+        Public Function mmc() As String
+            Return String.Empty
+        End Function
+        Public Function mmd() As String
+            Return String.Empty
+        End Function
+        Public Function mme() As String
+            Return String.Empty
+        End Function
+        Public Function mmf() As String
+            Return String.Empty
+        End Function
+        Public Function mmg() As String
+            Return String.Empty
+        End Function
+        Public Function mmh() As String
+            Return String.Empty
+        End Function
+        Public Function mmi() As String
+            Return String.Empty
+        End Function
+        Public Function mmj() As String
+            Return String.Empty
+        End Function
+        Public Function mmk() As String
+            Return String.Empty
+        End Function
+        Public Function mml() As String
+            Return String.Empty
+        End Function
+        Public Function mmm() As String
+            Return String.Empty
+        End Function
+        Public Function mmn() As String
+            Return String.Empty
+        End Function
+        Public Function mmo() As String
             Return String.Empty
         End Function
         Public Function mmp() As String
@@ -2333,6 +2906,321 @@ Namespace Global.ma
         Public Function msg() As String
             Return String.Empty
         End Function
+        Public Function Msg_109() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_13() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_258() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_262() As String
+            Return String.Empty
+        End Function
+        Public Function msg_264() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_266() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_267() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_268() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_269() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_270() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_271() As String
+            Return String.Empty
+        End Function
+        Public Function msg_275() As String
+            Return String.Empty
+        End Function
+        Public Function msg_276() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_278() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_279() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_282() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_283() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_284() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_285() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_286() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_287() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_288() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_289() As String
+            Return String.Empty
+        End Function
+        Public Function msg_290() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_291() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_292() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_293() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_294() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_295() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_296() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_297() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_298() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_299() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_300() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_301() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_302() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_303() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_304() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_305() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_306() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_307() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_308() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_309() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_310() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_311() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_312() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_313() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_314() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_315() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_316() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_317() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_318() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_319() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_320() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_321() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_322() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_323() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_324() As String
+            Return String.Empty
+        End Function
+        Public Function msg_325() As String
+            Return String.Empty
+        End Function
+        Public Function msg_326() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_327() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_328() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_329() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_330() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_331() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_332() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_333() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_334() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_335() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_336() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_337() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_338() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_339() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_340() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_341() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_342() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_344() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_345() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_346() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_347() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_348() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_349() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_350() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_40() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_450() As String
+            Return String.Empty
+        End Function
+        Public Function Msg_53() As String
+            Return String.Empty
+        End Function
+        Public Function msg_59() As String
+            Return String.Empty
+        End Function
+        Public Function msg_84() As String
+            Return String.Empty
+        End Function
+        Public Function MSG_kga1() As String
+            Return String.Empty
+        End Function
+        Public Function MSG_kga15() As String
+            Return String.Empty
+        End Function
+        Public Function MSG_kga16() As String
+            Return String.Empty
+        End Function
+        Public Function MSG_kga3() As String
+            Return String.Empty
+        End Function
+        Public Function MSG_kga5() As String
+            Return String.Empty
+        End Function
+        Public Function MSG_kga6() As String
+            Return String.Empty
+        End Function
+        Public Function MSG_kga7() As String
+            Return String.Empty
+        End Function
+        Public Function MSG_kga8() As String
+            Return String.Empty
+        End Function
+        Public Function MSG_ks16() As String
+            Return String.Empty
+        End Function
+        Public Function MsgJAN2032() As String
+            Return String.Empty
+        End Function
+        Public Function MsgJAN2033() As String
+            Return String.Empty
+        End Function
+        Public Function MsgJAN2034() As String
+            Return String.Empty
+        End Function
+        Public Function MsgJAN2035() As String
+            Return String.Empty
+        End Function
+        Public Function MsgJAN2036() As String
+            Return String.Empty
+        End Function
+        Public Function MsgJAN2043() As String
+            Return String.Empty
+        End Function
+        Public Function MsgTitle() As String
+            Return String.Empty
+        End Function
+        Public Function MsgTitleInfo() As String
+            Return String.Empty
+        End Function
         Public Function msh() As String
             Return String.Empty
         End Function
@@ -2676,6 +3564,9 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function mzc() As String
+            Return String.Empty
+        End Function
+        Public Function MzC476() As String
             Return String.Empty
         End Function
         Public Function mzd() As String
@@ -5960,6 +6851,9 @@ Namespace Global.ma
         Public Function ozz() As String
             Return String.Empty
         End Function
+        Public Function p52() As String
+            Return String.Empty
+        End Function
         Public Function paa() As String
             Return String.Empty
         End Function
@@ -7145,6 +8039,12 @@ Namespace Global.ma
         Public Function prk() As String
             Return String.Empty
         End Function
+        Public Function p繰り返さない() As String
+            Return String.Empty
+        End Function
+        Public Function p繰り返す() As String
+            Return String.Empty
+        End Function
         Public Function qhi() As String
             Return String.Empty
         End Function
@@ -7562,6 +8462,18 @@ Namespace Global.ma
         Public Function str() As String
             Return String.Empty
         End Function
+        Public Function Strings_Low() As String
+            Return String.Empty
+        End Function
+        Public Function Strings_Middle() As String
+            Return String.Empty
+        End Function
+        Public Function Strings_NG() As String
+            Return String.Empty
+        End Function
+        Public Function Strings_Up() As String
+            Return String.Empty
+        End Function
         Public Function sts() As String
             Return String.Empty
         End Function
@@ -7631,6 +8543,24 @@ Namespace Global.ma
         Public Function tateFontName() As String
             Return String.Empty
         End Function
+        Public Function TENJ_e() As String
+            Return String.Empty
+        End Function
+        Public Function TENJ_H() As String
+            Return String.Empty
+        End Function
+        Public Function TENJ_k() As String
+            Return String.Empty
+        End Function
+        Public Function TENJ_kt() As String
+            Return String.Empty
+        End Function
+        Public Function TENJ_ss() As String
+            Return String.Empty
+        End Function
+        Public Function TENJ_Y() As String
+            Return String.Empty
+        End Function
         Public Function Text1() As String
             Return String.Empty
         End Function
@@ -7638,6 +8568,12 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function tpw() As String
+            Return String.Empty
+        End Function
+        Public Function tpy() As String
+            Return String.Empty
+        End Function
+        Public Function tpz() As String
             Return String.Empty
         End Function
         Public Function tqb() As String
@@ -7746,6 +8682,111 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function ttw() As String
+            Return String.Empty
+        End Function
+        Public Function W3T_Joken() As String
+            Return String.Empty
+        End Function
+        Public Function W3T_JusokuCount() As String
+            Return String.Empty
+        End Function
+        Public Function W3T_KihonKeijo() As String
+            Return String.Empty
+        End Function
+        Public Function W3T_LimitKabe() As String
+            Return String.Empty
+        End Function
+        Public Function W3T_not_cho_jyo() As String
+            Return String.Empty
+        End Function
+        Public Function W3T_RyoEndJunKabe() As String
+            Return String.Empty
+        End Function
+        Public Function W3T_SujikaiNaname_count() As String
+            Return String.Empty
+        End Function
+        Public Function W3T_SujikaiSansyou_count() As String
+            Return String.Empty
+        End Function
+        Public Function W3T_SujikaiVertical_count() As String
+            Return String.Empty
+        End Function
+        Public Function W3T_tyojyo_hosei() As String
+            Return String.Empty
+        End Function
+        Public Function W4T_Diagonal_member_Hosei() As String
+            Return String.Empty
+        End Function
+        Public Function W4T_DistKabeNaiNot() As String
+            Return String.Empty
+        End Function
+        Public Function W4T_HankoHosei() As String
+            Return String.Empty
+        End Function
+        Public Function W4T_HeightHosei() As String
+            Return String.Empty
+        End Function
+        Public Function W4T_HiuchiMenkin() As String
+            Return String.Empty
+        End Function
+        Public Function W4T_Hyoka() As String
+            Return String.Empty
+        End Function
+        Public Function W4T_InshuHoho() As String
+            Return String.Empty
+        End Function
+        Public Function W4T_InshuKumiawase() As String
+            Return String.Empty
+        End Function
+        Public Function W4T_JikuTaTrs() As String
+            Return String.Empty
+        End Function
+        Public Function W4T_JusokuHosei() As String
+            Return String.Empty
+        End Function
+        Public Function W4T_kakuho() As String
+            Return String.Empty
+        End Function
+        Public Function W4T_KeijoHoho() As String
+            Return String.Empty
+        End Function
+        Public Function W4T_KekkaToben() As String
+            Return String.Empty
+        End Function
+        Public Function W4T_KoyaBariHosei() As String
+            Return String.Empty
+        End Function
+        Public Function W4T_KoyaBariTerm() As String
+            Return String.Empty
+        End Function
+        Public Function W4T_KoyaBariTrs() As String
+            Return String.Empty
+        End Function
+        Public Function W4T_NaiyouMemo() As String
+            Return String.Empty
+        End Function
+        Public Function W4T_NotTaishoEndAdjust() As String
+            Return String.Empty
+        End Function
+        Public Function W4T_NotTaishoKabeHanko() As String
+            Return String.Empty
+        End Function
+        Public Function W4T_NotTaishoSetsugoBu() As String
+            Return String.Empty
+        End Function
+        Public Function W4T_RyEndAdjust() As String
+            Return String.Empty
+        End Function
+        Public Function W4T_Setubi_Grid_Katamae1() As String
+            Return String.Empty
+        End Function
+        Public Function W4T_Setubi_SetuKabe_Memo1() As String
+            Return String.Empty
+        End Function
+        Public Function W4T_TooshiBashira() As String
+            Return String.Empty
+        End Function
+        Public Function W4T_TyousetsuJohoDaiq() As String
             Return String.Empty
         End Function
         Public Function WallSpecChangedMessage() As String
@@ -8420,6 +9461,30 @@ Namespace Global.ma
         Public Function ΘΥ() As String
             Return String.Empty
         End Function
+        Public Function Θа() As String
+            Return String.Empty
+        End Function
+        Public Function Θб() As String
+            Return String.Empty
+        End Function
+        Public Function Θв() As String
+            Return String.Empty
+        End Function
+        Public Function Θг() As String
+            Return String.Empty
+        End Function
+        Public Function Θд() As String
+            Return String.Empty
+        End Function
+        Public Function Θе() As String
+            Return String.Empty
+        End Function
+        Public Function Θж() As String
+            Return String.Empty
+        End Function
+        Public Function Θз() As String
+            Return String.Empty
+        End Function
         Public Function ΘФ() As String
             Return String.Empty
         End Function
@@ -8441,16 +9506,16 @@ Namespace Global.ma
         Public Function ΘЫ() As String
             Return String.Empty
         End Function
-        Public Function Θь() As String
+        Public Function ΘЬ() As String
             Return String.Empty
         End Function
-        Public Function Θэ() As String
+        Public Function ΘЭ() As String
             Return String.Empty
         End Function
-        Public Function Θю() As String
+        Public Function ΘЮ() As String
             Return String.Empty
         End Function
-        Public Function Θя() As String
+        Public Function ΘЯ() As String
             Return String.Empty
         End Function
         Public Function Θё() As String
@@ -10613,6 +11678,15 @@ Namespace Global.ma
         Public Function ө() As String
             Return String.Empty
         End Function
+        Public Function そ() As String
+            Return String.Empty
+        End Function
+        Public Function わせ大扉() As String
+            Return String.Empty
+        End Function
+        Public Function わせ定() As String
+            Return String.Empty
+        End Function
         Public Function サンプル名01() As String
             Return String.Empty
         End Function
@@ -10703,13 +11777,28 @@ Namespace Global.ma
         Public Function 入力項目出力文字() As String
             Return String.Empty
         End Function
+        Public Function 区() As String
+            Return String.Empty
+        End Function
         Public Function 図番号見出し() As String
             Return String.Empty
         End Function
         Public Function 壁倍率文字() As String
             Return String.Empty
         End Function
+        Public Function 外() As String
+            Return String.Empty
+        End Function
+        Public Function 夫() As String
+            Return String.Empty
+        End Function
         Public Function 実線() As String
+            Return String.Empty
+        End Function
+        Public Function 小数書式() As String
+            Return String.Empty
+        End Function
+        Public Function 屋() As String
             Return String.Empty
         End Function
         Public Function 座標() As String
@@ -10748,13 +11837,28 @@ Namespace Global.ma
         Public Function 建物重量ﾌｫｰﾑ3_3() As String
             Return String.Empty
         End Function
+        Public Function 改行() As String
+            Return String.Empty
+        End Function
+        Public Function 梁() As String
+            Return String.Empty
+        End Function
         Public Function 求積寸法印刷() As String
+            Return String.Empty
+        End Function
+        Public Function 注() As String
+            Return String.Empty
+        End Function
+        Public Function 火() As String
             Return String.Empty
         End Function
         Public Function 点線() As String
             Return String.Empty
         End Function
         Public Function 版表示見出し() As String
+            Return String.Empty
+        End Function
+        Public Function 甲() As String
             Return String.Empty
         End Function
         Public Function 番号区切文字() As String
@@ -10767,6 +11871,9 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function 程利_止() As String
+            Return String.Empty
+        End Function
+        Public Function 筋かい検索文字列() As String
             Return String.Empty
         End Function
         Public Function 総壁開口面積印刷() As String
@@ -10808,6 +11915,12 @@ Namespace Global.ma
         Public Function 達率() As String
             Return String.Empty
         End Function
+        Public Function 鉄() As String
+            Return String.Empty
+        End Function
+        Public Function 閉じ括弧() As String
+            Return String.Empty
+        End Function
         Public Function 開口位置寸法一覧() As String
             Return String.Empty
         End Function
@@ -10818,6 +11931,12 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function 開口面積一覧() As String
+            Return String.Empty
+        End Function
+        Public Function 防() As String
+            Return String.Empty
+        End Function
+        Public Function 雨() As String
             Return String.Empty
         End Function
         Public Function 頁番号末尾() As String
@@ -10835,7 +11954,7 @@ Namespace Global.ma
         Public Function 項目7見出し() As String
             Return String.Empty
         End Function
-        Public Function Ｘ() As String
+        Public Function ｘ() As String
             Return String.Empty
         End Function
         Public Function Ｙ() As String
