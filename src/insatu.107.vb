@@ -1848,7 +1848,7 @@ Print_Page5_1:
             柱負担面積作図Chk = True
             Call 柱負担面積作図(e.Graphics)
             柱負担面積作図Chk = False
-            Call 柱負担面積図描画6(e.Graphics)
+            Call 床面積算定図描画3(e.Graphics)
             Call 床面積算定表描画(e.Graphics)
             Call 書式設定8()
             ' After the last floor, 印刷順4_1 and 印刷順4_2 return to 1 and 縮尺 to 1 for the next
@@ -2551,7 +2551,7 @@ Print_Page5_1:
                 JikuHyoji = 2
                 軸組図描画(e.Graphics)
                 軸組図基準線描画(e.Graphics)
-                軸組図Y線描画(e.Graphics)
+                軸組図X線描画(e.Graphics)
                 施工範囲読込()
                 施工範囲決定()
 
@@ -2723,13 +2723,13 @@ Print_Page5_1:
             Do
                 JikuHyoji = 3
                 軸組図斜め描画(e.Graphics)
-                ' Column 0 of the current NanameSinData row picks the axis drawing: 3 uses
-                ' 斜め軸X描画 and 4 uses 斜め軸Y描画. Any other value draws neither.
+                ' Column 0 of the current NanameSinData row picks the axis drawing: 3 and 4 both
+                ' call 斜め軸X描画, which draws the X or Y frame by that code. Any other value draws neither.
                 If NanameSinData(NTori, 0) = 3 Then
                     斜め軸X描画(e.Graphics)
                 End If
                 If NanameSinData(NTori, 0) = 4 Then
-                    斜め軸Y描画(e.Graphics)
+                    斜め軸X描画(e.Graphics)
                 End If
                 書式設定9()
                 斜め軸組部材描画(e.Graphics)

@@ -8,7 +8,7 @@ Partial Public Class insatu
 	''' Draws the page heading for the bpk/bpn pair, then a ruled table. Its rows depend on bpk,
 	''' bpn, the area kinds found in MensekiData and Kaidate.
 	''' </summary>
-	Private Sub bwa(ByVal gr As Graphics)
+	Private Sub 床面積算定表描画(ByVal gr As Graphics)
 		Dim hasFloor, hasBalcony, hasAttic, hasRoof As Boolean
 		Dim workA(1) As Object
 		Dim workB(1) As Object

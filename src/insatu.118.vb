@@ -30,7 +30,7 @@ Partial Public Class insatu
         aa.DrawString(btv, mojifont, Brushes.Black, PX, PY)
     End Sub
 
-    Private Sub bwc(aa As System.Drawing.Graphics)
+    Private Sub 柱負担面積図描画1(aa As System.Drawing.Graphics)
         Dim sp As New System.Drawing.StringFormat
         Dim GRAPHPEN As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim GRAPHBRS As New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))

@@ -1,7 +1,7 @@
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 
-    Private Sub bwd(gr As System.Drawing.Graphics)
+    Private Sub 床面積算定図描画1(gr As System.Drawing.Graphics)
         Dim coords() As Single
         Dim labelFont As Font
         Dim gridPos As Single
@@ -176,9 +176,9 @@ Partial Public Class insatu
             End If
         Next
     End Sub
-    Private Sub bwe(gr As System.Drawing.Graphics)
-        ' This undoes bwd's transform in reverse order. It needs the same brh, bps and bpt that
-        ' bwd used.
+    Private Sub 床面積算定図描画3(gr As System.Drawing.Graphics)
+        ' This undoes the transform of 床面積算定図描画1 or 柱負担面積図描画1 in reverse order. It needs
+        ' the same brh, bps and bpt that they used.
         gr.ScaleTransform(1 / brh, -1 / brh)
         gr.TranslateTransform(bps / -2, bpt / -2 + 33)
         System.Threading.Thread.Sleep(100)

@@ -8,7 +8,7 @@ Partial Public Class insatu
     ''' Anything drawn later lands on top, so this order keeps the current floor above the backdrop
     ''' and the thick area and wall-length lines above both.
     ''' </summary>
-    Private Sub bwf(ByVal g As Graphics)
+    Private Sub 床面積算定図描画2(ByVal g As Graphics)
         Dim workVal As Double
 
         Dim xy(4) As Integer

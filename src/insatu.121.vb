@@ -1,7 +1,7 @@
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 
-    Private Sub bwg(ByVal aa As System.Drawing.Graphics)
+    Private Sub 柱負担面積図描画3(ByVal aa As System.Drawing.Graphics)
         Dim i, j As Integer
         Dim pp As Single()
         Dim l00 As New Pen(ColorTranslator.FromOle(RGB(100, 100, 100)))

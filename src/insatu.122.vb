@@ -2,7 +2,7 @@ Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 
     '柱負担面積図
-    Private Sub bwh(ByVal aa As Graphics)
+    Private Sub 柱負担面積作図(ByVal aa As Graphics)
         ' Draws one polygon per group number from 1 to ma.mh.KobetuHasiraHutanCount. Each polygon
         ' is built from the rows of ma.mh.HasiraHutanData whose column 8 holds that number and
         ' whose column 0 equals bpn. Depending on ma.mh.柱負担面積作図Chk, the polygon is either filled

@@ -1,6 +1,6 @@
 Partial Public Class insatu
 
-    Private Sub 分担間壁指示金物描画(ByVal aa As System.Drawing.Graphics)
+    Private Sub 柱負担面積図描画4(ByVal aa As System.Drawing.Graphics)
 
         Dim vPx(6) As Integer
         Dim i As Integer
@@ -25,7 +25,7 @@ Partial Public Class insatu
         Next i
 
     End Sub
-    Private Sub 分担柱脚指示金物描画(ByVal aa As System.Drawing.Graphics)
+    Private Sub 柱負担面積図描画5(ByVal aa As System.Drawing.Graphics)
 
         Dim vPx(6) As Integer
         Dim buf As Object

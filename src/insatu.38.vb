@@ -7,7 +7,7 @@ Partial Public Class insatu
     ''' draws three. Every y-flip in between comes in pairs, so the two calls at the end return gr
     ''' to its entry transform.
     ''' </summary>
-    Private Sub V2(ByVal gr As Drawing.Graphics)
+    Private Sub 立面図描画1(ByVal gr As Drawing.Graphics)
         'ペン作成（黒）
         Dim Pen As New Drawing.Pen(Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim myBrush As Drawing.SolidBrush = New Drawing.SolidBrush(Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))

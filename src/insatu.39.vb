@@ -10,7 +10,7 @@ Partial Public Class insatu
     ''' summary, a projected-area table per storey for both directions, and the two elevations
     ''' scaled to fit a shared frame.
     ''' </summary>
-    Private Sub 寸法を印刷する(ByVal g As Graphics)
+    Private Sub 立面図描画2(ByVal g As Graphics)
 
         Dim p As New Pen(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim myBrush As New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))

@@ -18,7 +18,7 @@ Partial Public Class insatu
     ' #################################################################################
     '   Grid
     ' #################################################################################
-    Private Sub y(g As System.Drawing.Graphics)
+    Private Sub 軸組図描画(g As System.Drawing.Graphics)
         ' Draws the plan page: the title and optional date and name lines in page units, then the
         ' scaled frame, level lines, labels and grid in model units about a centred origin.
         Dim lineVal(4) As Single

@@ -2,7 +2,7 @@ Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub z(ByVal grp As System.Drawing.Graphics)
+    Private Sub 軸組図斜め描画(ByVal grp As System.Drawing.Graphics)
 
         Dim pos() As Single
         Dim fnt As Font

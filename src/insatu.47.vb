@@ -7,7 +7,7 @@ Partial Public Class insatu
     ''' which is a field and stays advanced for the caller. brk = 1 halves every horizontal size and
     ''' uses smaller vertical steps.
     ''' </summary>
-    Private Sub 鉄筋拾い(ByVal g As Graphics)
+    Private Sub 軸組図部材描画(ByVal g As Graphics)
         Dim R As Single()
         Dim i As Integer, POSX As Object
         Dim p As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))

@@ -12,7 +12,7 @@ Partial Public Class insatu
     ''' JikuHyoji 2 lays them along Y from lines on a type-1 axis. Any other value draws neither
     ''' bands nor labels.
     ''' </summary>
-    Private Sub 基礎計算(ByVal g As System.Drawing.Graphics)
+    Private Sub 軸組図X線描画(ByVal g As System.Drawing.Graphics)
         Dim rect As System.Drawing.Rectangle
 
 

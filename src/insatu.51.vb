@@ -7,7 +7,7 @@ Partial Public Class insatu
     ''' uses the X widths and SinData kind 1. A kind of 4 uses the Y widths and SinData kind 2. Any
     ''' other kind draws nothing.
     ''' </summary>
-    Private Sub 画面印刷(ByVal g As Graphics)
+    Private Sub 斜め軸X描画(ByVal g As Graphics)
         Dim Npen As Pen = New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim kafd As SolidBrush = New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim Msize As Single '文字サイズ
