@@ -9,7 +9,7 @@ Partial Public Class insatu
     ''' bqx is the vertical position of the next contents row, and btv holds each string before it
     ''' is drawn.
     ''' </summary>
-    Private Sub bvp(g As Graphics)
+    Private Sub 目次最終描画(g As Graphics)
         Dim blackPen As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim blackBrush As New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim fontSize As Single

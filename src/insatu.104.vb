@@ -12,7 +12,7 @@ Partial Public Class insatu
     ''' printed pages, so a change to how a section paginates needs the same change here. It also
     ''' writes PLeft, PTop, KabeSiyoCount, KabeSiyoDB, JikuHyoji, ListBox1, bqx, bpb and bti.
     ''' </summary>
-    Private Sub bvq(ByVal aa As System.Drawing.Graphics)
+    Private Sub 目次描画(ByVal aa As System.Drawing.Graphics)
 
         Dim xx(4) As Single
         Dim i, ii, k, i2, iii As Integer

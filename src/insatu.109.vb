@@ -1,7 +1,7 @@
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 
-    Private Sub bvu(ByVal g As Graphics)
+    Private Sub 表紙描画(ByVal g As Graphics)
         Dim rect As Rectangle
 
         ' Any error from here on jumps to L0, which overprints the grey fallback text;

@@ -8,7 +8,7 @@ Partial Public Class insatu
     ''' read from the maincad controls at draw time, parsed with Val and printed with Format, using
     ''' ma.ml.kfa() as the pattern. The method ends by disposing g.
     ''' </summary>
-    Private Sub bwl(ByVal g As Graphics) '構造図本文作成
+    Private Sub 柱小径描画1(ByVal g As Graphics) '構造図本文作成
         ' calc is reused in turn for snow loads, sums, heights and rates. Read it only right after
         ' the assignment that belongs to the cell being printed.
         Dim calc, area, tmp, openWeight As Single

@@ -1,7 +1,7 @@
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 
-    Private Sub bwm( _
+    Private Sub 柱小径描画2( _
           ByVal gr As System.Drawing.Graphics _
           )
 

@@ -1,6 +1,6 @@
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
-    Private Sub San(ByVal e As Graphics)
+    Private Sub 特殊壁仕様描画(ByVal e As Graphics)
         Dim Line1, pen1 As System.Drawing.Pen
         Dim Line2 As System.Drawing.SolidBrush
         Dim FontObj As Font

@@ -10,7 +10,7 @@ Partial Public Class insatu
     ''' measured from mh.PLeft and mh.PTop over a table width of 180, and bqx moves down the page as
     ''' each part is added.
     ''' </summary>
-    Private Sub buv(g As Graphics)
+    Private Sub 壁量係数計算描画1(g As Graphics)
         Dim linePen As Pen = New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim blackBrush As SolidBrush = New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))
         ' wt1 and wt2 are Single scratch values, reused for each derived figure on the page.

@@ -7,7 +7,7 @@ Partial Public Class insatu
     ''' rules can be drawn once the bottom is known. Every x is an offset from ma.mh.PLeft across a
     ''' table 180 units wide.
     ''' </summary>
-    Private Sub buw(ByVal aa As Graphics)
+    Private Sub 壁量係数計算描画2(ByVal aa As Graphics)
         Dim myBrush As SolidBrush
         ' Pen width switches between 0.3 for outer and section rules and 0.1 for inner lines. Each
         ' thick stretch must set 0.1 again before inner lines are drawn.

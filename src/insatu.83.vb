@@ -11,7 +11,7 @@ Partial Public Class insatu
     ''' bqz and bra are not declared in this method, so their last values remain after it returns.
     ''' Every value is read from maincad controls at print time.
     ''' </summary>
-    Private Sub bux(ByVal aa As Graphics)
+    Private Sub 柱小径描画3(ByVal aa As Graphics)
         Dim bvw As Font
         Dim bvx As Integer
         Dim bvy As Single

@@ -9,7 +9,7 @@ Partial Public Class insatu
     ''' frame. Sy, bqx, bqy, bqz and the remark fields are not declared here, so they are shared
     ''' with the rest of the class, and bqx ends at the bottom of the last frame drawn.
     ''' </summary>
-    Private Sub buy(ByVal aa As System.Drawing.Graphics)
+    Private Sub 柱小径描画4(ByVal aa As System.Drawing.Graphics)
 
 
         ' One pen does all the drawing. Its Width switches between 0.3 for outer frames and
