@@ -22,7 +22,7 @@ Partial Public Class insatu
     ''' This draws one A3 landscape page in mm: the header lines, the grey watermark, and the page
     ''' number when it is enabled. It updates KanriNo and ma.mh.PLeft/PTop.
     ''' </summary>
-    Private Sub A3横出力(ByVal g As System.Drawing.Graphics)
+    Private Sub 平面図A3見出し描画(ByVal g As System.Drawing.Graphics)
 
         '用紙 A3横出力
         Dim pen As New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))

@@ -3,7 +3,7 @@ Imports System.Drawing.Printing
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 
-    Private Sub PrintSetugoTable(oG6 As Graphics)
+    Private Sub N値計算描画(oG6 As Graphics)
 
         Dim F5() As Single
         Dim CHKFont As Font, CHKc As Integer, K3 As Integer, LineNo As Integer

@@ -6,7 +6,7 @@ Partial Public Class insatu
     ''' wide, with columns split at 10, 20, 30 and 160, and each row is 5 units high. bqx tracks the
     ''' current y and ends at the table bottom.
     ''' </summary>
-    Private Sub bvi(ByVal aa As Graphics)
+    Private Sub 水平構面仕様描画(ByVal aa As Graphics)
 
         Dim ab As Font
         Dim ac As Single

@@ -1,7 +1,7 @@
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 
-    Private Sub 開口基礎伏図(ByVal aa As System.Drawing.Graphics)
+    Private Sub 火打構面2階描画(ByVal aa As System.Drawing.Graphics)
         Dim ai As System.Drawing.Pen = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim ah As New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim ag As Single = 9.0#

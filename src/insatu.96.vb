@@ -9,7 +9,7 @@ Partial Class insatu
     ''' from mh.PLeft. Column dividers sit at 9 and at 28 + n*19 (28, 47, … 161), so column n is
     ''' centred at 18.5 + n*19.
     ''' </summary>
-    Private Sub YukaBairituInsatu(ByVal g As Graphics)
+    Private Sub 火打構面描画(ByVal g As Graphics)
         Dim C_Font As Font
         Dim i, j, k As Integer
         Dim B As SolidBrush
