@@ -7,7 +7,7 @@ Partial Public Class insatu
     ''' Draws the whole summary page onto aa in one pass, top to bottom. The vertical position is
     ''' carried in bqx, box tops in bqy and bqz, and each cell's text in btv.
     ''' </summary>
-    Private Sub bvr(ByVal aa As Graphics)
+    Private Sub 準耐力壁等計算描画1(ByVal aa As Graphics)
         Dim DVal, wariaiHyoji As Single
         ' One pen is reused throughout. Its width switches between 0.3 mm for frames and section
         ' rules and 0.1 mm for row and column dividers, so every line uses whatever width was set

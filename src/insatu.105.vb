@@ -9,7 +9,7 @@ Partial Public Class insatu
     ''' the top of the current framed table, for its side borders, and bqz holds the top of its
     ''' column dividers.
     ''' </summary>
-    Private Sub bvs(ByVal gr As System.Drawing.Graphics)
+    Private Sub 準耐力壁等計算描画2(ByVal gr As System.Drawing.Graphics)
         Dim y As Single
         Dim pen As System.Drawing.Pen
         Dim fnt As System.Drawing.Font

@@ -2,7 +2,7 @@ Partial Public Class insatu
     Inherits Form
 
     '　  面積表の印刷（耐火）
-    Private Sub W(ByVal g As Graphics)
+    Private Sub 地震時壁量係数描画1(ByVal g As Graphics)
         ' Draws the floor-area table for level bpn at tenkyokuLimit, then its subtotal and
         ' summary rows, then an optional ventilation table. tenkyokuLimit, cc, pstr, bst, bsu
         ' and bpn are all written here. Table rows are 3 page units apart.

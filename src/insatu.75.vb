@@ -6,7 +6,7 @@ Partial Public Class insatu
     ''' table, totals, the per-wall lists for both directions, sums and ratios. It also updates
     ''' JusokuKabeHantei and JusokuKabeRitu for that floor as a side effect.
     ''' </summary>
-    Private Sub fReportPrintH600S(ByVal g As Graphics)
+    Private Sub 納まり詳細描画1(ByVal g As Graphics)
 
         Dim myPen As Pen = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim myfont As Font

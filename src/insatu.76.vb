@@ -6,7 +6,7 @@ Partial Public Class insatu
     ''' advances bqx as it goes, and because bqx is not a local, its value persists after return.
     ''' Besides drawing, it overwrites the sufficiency and judgement values in ma.mh.
     ''' </summary>
-    Private Sub 図(ByVal sg1 As Graphics)
+    Private Sub 納まり詳細描画2(ByVal sg1 As Graphics)
 
         Dim PenBlack As Pen = New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim FontBase As Font

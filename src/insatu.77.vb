@@ -8,7 +8,7 @@ Partial Public Class insatu
     ''' bov(j) and bow(j). Any runtime error jumps to ErrHandler. Tables already drawn stay on the
     ''' page, and later storeys are skipped.
     ''' </summary>
-    Private Sub insatuPrc38_4(ByVal g As Graphics)
+    Private Sub バランス描画(ByVal g As Graphics)
         '地盤面ごとの壁量
 
         Dim objPen As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))

@@ -6,7 +6,7 @@ Partial Public Class insatu
     '　【引数】  aa - グラフィックオブジェクト
     '　【戻値】  なし
     '********************************************************************************
-    Private Sub bvh(ByVal aa As System.Drawing.Graphics)
+    Private Sub 準耐力壁等描画(ByVal aa As System.Drawing.Graphics)
         ' Draws the whole report page onto aa in one pass. X positions are offsets from mh.PLeft
         ' across a table 180 wide, and rows are spaced 3 apart down from mh.PTop. btd, bte, btf,
         ' btv, bqx, bqy, bqz and bra are not declared here, so they keep their values between

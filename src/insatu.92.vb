@@ -16,7 +16,7 @@ Partial Public Class insatu
     ''' after the On Error line stops the table and draws a grey message over whatever was already
     ''' drawn.
     ''' </summary>
-    Private Sub PrintYuka(ByVal gfx As Graphics)
+    Private Sub 地震時壁量係数描画2(ByVal gfx As Graphics)
         Dim p1 As Pen
         Dim f1 As Font
         Dim i As Integer

@@ -9,7 +9,7 @@ Partial Public Class insatu
     ''' X set and then the Y set, and finally the outer frame and column lines. Any runtime error
     ''' jumps to ErrKabe202, which draws only a large grey notice over whatever was already drawn.
     ''' </summary>
-    Private Sub 縦力ページ(ByVal g As Graphics)
+    Private Sub 耐力壁線一覧描画(ByVal g As Graphics)
         Dim myfont As System.Drawing.Font
         Dim i, j, k, n As Integer   '汎用カウンタ
         Dim posx, posy As Single

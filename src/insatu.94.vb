@@ -1,7 +1,7 @@
 Partial Public Class insatu
     Inherits Form
 
-    Private Sub 壁倍率表Std5(ByVal g As Graphics)
+    Private Sub 耐力壁線描画(ByVal g As Graphics)
         Dim pn As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim br As New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim fo As Font
