@@ -5,7 +5,7 @@ Partial Public Class insatu
     ''' Draws the report page frame with all coordinates in millimetres, and advances the page
     ''' counter btg on every call that prints a number.
     ''' </summary>
-    Private Sub D2(ByVal g As Graphics)
+    Private Sub pICON2(ByVal g As Graphics)
         Dim fnt As Font
         Dim fontSize As Single
         Dim brush As SolidBrush

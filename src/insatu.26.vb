@@ -230,7 +230,7 @@ Partial Public Class insatu
     ''' <summary>
     ''' Draws the title of the hardware usage list page.
     ''' </summary>
-    Private Sub n(ByVal g As System.Drawing.Graphics)
+    Private Sub 金物平面図見出し描画(ByVal g As System.Drawing.Graphics)
 
         Dim fnt As Font
         Dim fontSize As Single

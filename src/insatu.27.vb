@@ -5,7 +5,7 @@ Imports VB = Microsoft.VisualBasic
 Partial Public Class insatu
 	Inherits System.Windows.Forms.Form
 
-    Private Sub N2(ByVal g As Graphics)
+    Private Sub pICON(ByVal g As Graphics)
         Const FontSize As Double = 9 'フォントサイズ
         Const FontSizeL As Single = 10.5 '大きいフォントサイズ
 

@@ -15,7 +15,7 @@ Partial Public Class insatu
     Private strFIMEI As String
     Private strtategaki As String
 
-    Private Sub O2(ByVal aa As Graphics)
+    Private Sub p計算書1(ByVal aa As Graphics)
 
         Dim aaa As System.Drawing.Font
         Dim bb As Single

@@ -8,7 +8,7 @@ Partial Public Class insatu
     ''' Draws the wall specification table: collects the distinct wall types, then prints them as
     ''' ruled rows sorted by length. Any runtime error switches to the grey notice at lll.
     ''' </summary>
-    Private Sub buo(ByVal gr As System.Drawing.Graphics)
+    Private Sub 耐力壁仕様続き描画(ByVal gr As System.Drawing.Graphics)
         Dim fnt As System.Drawing.Font
         Dim i As Integer
         Dim work

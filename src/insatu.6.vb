@@ -5,7 +5,7 @@ Imports System.Runtime.InteropServices.Marshal
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 
-    Private Sub A(ByVal aa As System.Drawing.Graphics)
+    Private Sub 耐力壁仕様表描画(ByVal aa As System.Drawing.Graphics)
         Dim sc As Integer
         Dim mc As Object
         Dim dc As Object
