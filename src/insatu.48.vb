@@ -1,7 +1,7 @@
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 
-    Private Sub 軸線(ByVal aa As Graphics)
+    Private Sub 軸組図寸法描画(ByVal aa As Graphics)
         Dim ai As New System.Drawing.Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim ah As New System.Drawing.SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim ag As Single = 9.0
