@@ -20,26 +20,26 @@ Partial Public Class betakiso
 
         ' If either flag is True, the print stops here, before any dialog or control is changed.
         If (HozonCHK Or ベタ基礎登録Chk) Then
-            MessageBox.Show(Msg.pbw, Msg.msgTitle, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            MessageBox.Show(ml.pbw, ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
 
         ' The Then branch is empty on purpose. Only the listed file names go on; every other name
         ' shows the warning and stops.
-        If (FileName = Msg.npf Or FileName = Msg.npg) Or _
-            (FileName = Msg.tqu) Or _
-            (FileName = Msg.nph Or FileName = Msg.npi Or FileName = Msg.npj Or FileName = Msg.npk) Or _
-            (FileName = Msg.npl Or FileName = Msg.npm Or FileName = Msg.npn Or FileName = Msg.npo Or FileName = Msg.npp Or FileName = Msg.npq) Then
+        If (FileName = ml.npf Or FileName = ml.npg) Or _
+            (FileName = ml.tqu) Or _
+            (FileName = ml.nph Or FileName = ml.npi Or FileName = ml.npj Or FileName = ml.npk) Or _
+            (FileName = ml.npl Or FileName = ml.npm Or FileName = ml.npn Or FileName = ml.npo Or FileName = ml.npp Or FileName = ml.npq) Then
 
         Else
-            MessageBox.Show(Msg.pbu, Msg.msgTitle, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.pbu, ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
             Exit Sub
 
         End If
 
         ' When 体験版Chk is False, the print is refused.
         If 体験版Chk = False Then
-            MessageBox.Show(Msg.pbv, Msg.msgTitle2, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.pbv, ml.µр, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
             Exit Sub
         End If
 
@@ -52,7 +52,7 @@ Partial Public Class betakiso
                     If (Val(Beta接地圧(i, 3)) > 0 And Val(maincad.Text地耐力上屋平家.Text) > 0) And Val(Beta接地圧(i, 3)) <> Val(maincad.Text地耐力上屋平家.Text) Then
                         ' Cancel abandons the whole print setup. OK continues, and Exit For makes
                         ' sure the question is asked at most once for this check.
-                        If MessageBox.Show(Msg.msg接地圧地耐力確認, Msg.kfm, MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.OK Then Exit Sub
+                        If MessageBox.Show(ml.msg接地圧地耐力確認, ml.kfm, MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.OK Then Exit Sub
                         Exit For
                     End If
                 Next
@@ -63,7 +63,7 @@ Partial Public Class betakiso
                     For i = 0 To 5
                         If ((Val(Beta接地圧(i, 3)) > 0 And Val(maincad.Text地耐力上屋その他.Text) > 0) And Val(Beta接地圧(i, 3)) <> Val(maincad.Text地耐力上屋その他.Text)) Or _
                            ((Val(Beta接地圧(i, 4)) > 0 And Val(maincad.Text地耐力上屋平家.Text) > 0) And Val(Beta接地圧(i, 4)) <> Val(maincad.Text地耐力上屋平家.Text)) Then
-                            If MessageBox.Show(Msg.msg接地圧地耐力確認, Msg.kfm, MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.OK Then Exit Sub
+                            If MessageBox.Show(ml.msg接地圧地耐力確認, ml.kfm, MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.OK Then Exit Sub
                             Exit For
                         End If
                     Next
@@ -76,7 +76,7 @@ Partial Public Class betakiso
 
                 For i = 0 To 5
                     If (Val(Beta接地圧(i, 3)) > 0 And Val(maincad.Text簡地耐力上屋平家.Text) > 0) And Val(Beta接地圧(i, 3)) <> Val(maincad.Text簡地耐力上屋平家.Text) Then
-                        If MessageBox.Show(Msg.msg接地圧簡地耐力確認, Msg.kfm, MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.OK Then Exit Sub
+                        If MessageBox.Show(ml.msg接地圧簡地耐力確認, ml.kfm, MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.OK Then Exit Sub
                         Exit For
                     End If
                 Next
@@ -87,7 +87,7 @@ Partial Public Class betakiso
                     For i = 0 To 5
                         If ((Val(Beta接地圧(i, 3)) > 0 And Val(maincad.Text簡地耐力上屋その他.Text) > 0) And Val(Beta接地圧(i, 3)) <> Val(maincad.Text簡地耐力上屋その他.Text)) Or _
                            ((Val(Beta接地圧(i, 4)) > 0 And Val(maincad.Text簡地耐力上屋平家.Text) > 0) And Val(Beta接地圧(i, 4)) <> Val(maincad.Text簡地耐力上屋平家.Text)) Then
-                            If MessageBox.Show(Msg.msg接地圧簡地耐力確認, Msg.kfm, MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.OK Then Exit Sub
+                            If MessageBox.Show(ml.msg接地圧簡地耐力確認, ml.kfm, MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.OK Then Exit Sub
                             Exit For
                         End If
                     Next
@@ -99,10 +99,10 @@ Partial Public Class betakiso
 
         For i = 0 To 5
 
-            ' Only rows whose column 2 equals Msg.mxc are compared against the horizontal load in
+            ' Only rows whose column 2 equals ml.mxc are compared against the horizontal load in
             ' Beta水平荷重(63).
-            If Beta接地圧(i, 2) = Msg.mxc And Val(Beta水平荷重(63)) > 0 And Val(Beta接地圧(i, 11)) > 0 And Val(Beta水平荷重(63)) <> Val(Beta接地圧(i, 11)) Then
-                If MessageBox.Show(Msg.msg接地圧水平荷重確認, Msg.kfm, MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.OK Then Exit Sub
+            If Beta接地圧(i, 2) = ml.mxc And Val(Beta水平荷重(63)) > 0 And Val(Beta接地圧(i, 11)) > 0 And Val(Beta水平荷重(63)) <> Val(Beta接地圧(i, 11)) Then
+                If MessageBox.Show(ml.msg接地圧水平荷重確認, ml.kfm, MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.OK Then Exit Sub
                 Exit For
             End If
 
@@ -120,7 +120,7 @@ Partial Public Class betakiso
 
                     ElseIf (Val(maincad.Text地耐力上屋平家.Text) > 0 And Val(Betaスラブ(i, 9)) = Val(maincad.Text地耐力上屋平家.Text)) Then
                     Else
-                        If MessageBox.Show(Msg.msgスラブ地耐力確認, Msg.kfm, MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.OK Then Exit Sub
+                        If MessageBox.Show(ml.msgスラブ地耐力確認, ml.kfm, MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.OK Then Exit Sub
                         Exit For
                     End If
 
@@ -134,7 +134,7 @@ Partial Public Class betakiso
                     ElseIf (Val(maincad.Text簡地耐力上屋平家.Text) > 0 And Val(Betaスラブ(i, 9)) = Val(maincad.Text簡地耐力上屋平家.Text)) Then
 
                     Else
-                        If MessageBox.Show(Msg.msgスラブ地耐力確認, Msg.kfm, MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.OK Then Exit Sub
+                        If MessageBox.Show(ml.msgスラブ地耐力確認, ml.kfm, MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.OK Then Exit Sub
                         Exit For
                     End If
 
@@ -145,8 +145,8 @@ Partial Public Class betakiso
 
         For i = 0 To 9
 
-            If Betaスラブ(i, 8) = Msg.mxc And Val(Beta水平荷重(63)) > 0 And Val(Betaスラブ(i, 10)) > 0 And Val(Beta水平荷重(63)) <> Val(Betaスラブ(i, 10)) Then
-                If MessageBox.Show(Msg.msgスラブ水平荷重確認, Msg.kfm, MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.OK Then Exit Sub
+            If Betaスラブ(i, 8) = ml.mxc And Val(Beta水平荷重(63)) > 0 And Val(Betaスラブ(i, 10)) > 0 And Val(Beta水平荷重(63)) <> Val(Betaスラブ(i, 10)) Then
+                If MessageBox.Show(ml.msgスラブ水平荷重確認, ml.kfm, MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.OK Then Exit Sub
                 Exit For
             End If
 
@@ -163,7 +163,7 @@ Partial Public Class betakiso
                         ElseIf (Val(maincad.Text地耐力上屋その他無.Text) > 0 And Val(Beta基礎梁(i, 7)) = Val(maincad.Text地耐力上屋その他無.Text)) Then
 
                         Else
-                            If MessageBox.Show(Msg.tty, Msg.kfm, MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.OK Then Exit Sub
+                            If MessageBox.Show(ml.tty, ml.kfm, MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.OK Then Exit Sub
                             Exit For
                         End If
 
@@ -179,7 +179,7 @@ Partial Public Class betakiso
                         ElseIf (Val(maincad.Text簡地耐力上屋その他無.Text) > 0 And Val(Beta基礎梁(i, 7)) = Val(maincad.Text簡地耐力上屋その他無.Text)) Then
 
                         Else
-                            If MessageBox.Show(Msg.tty, Msg.kfm, MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.OK Then Exit Sub
+                            If MessageBox.Show(ml.tty, ml.kfm, MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.OK Then Exit Sub
                             Exit For
                         End If
 
@@ -191,8 +191,8 @@ Partial Public Class betakiso
 
         For i = 0 To 9
 
-            If Beta基礎梁(bjl, 12) = Msg.mxc And Val(Beta水平荷重(63)) > 0 And Val(Beta基礎梁(i, 14)) > 0 And Val(Beta水平荷重(63)) <> Val(Beta基礎梁(i, 14)) Then
-                If MessageBox.Show(Msg.msg基礎梁水平荷重確認, Msg.kfm, MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.OK Then Exit Sub
+            If Beta基礎梁(bjl, 12) = ml.mxc And Val(Beta水平荷重(63)) > 0 And Val(Beta基礎梁(i, 14)) > 0 And Val(Beta水平荷重(63)) <> Val(Beta基礎梁(i, 14)) Then
+                If MessageBox.Show(ml.msg基礎梁水平荷重確認, ml.kfm, MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.OK Then Exit Sub
                 Exit For
             End If
 
@@ -205,7 +205,7 @@ Partial Public Class betakiso
         Radio表示プレビュー.Checked = True
         Radio単頁印刷.Checked = True
         GroupBox103.Visible = False
-        Numeric部数.Text = Msg.部数初期値
+        Numeric部数.Text = ml.部数初期値
         プリンター列挙List.Items.Clear()
         プリンター選択Combo.Items.Clear()
 
@@ -430,7 +430,7 @@ Partial Public Class betakiso
 
         End If
 
-        Buttonベタ基礎印刷全選択.Text = Msg.mzm
+        Buttonベタ基礎印刷全選択.Text = ml.mzm
         ' The menu and tabs stay disabled while the print panel is open, so the data cannot change
         ' underneath it.
         MenuStrip1.Enabled = False
@@ -440,7 +440,7 @@ Partial Public Class betakiso
         Exit Sub
 
 ERR_SYORI:
-        MessageBox.Show(Msg.pby, Msg.msgTitle, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+        MessageBox.Show(ml.pby, ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
         Panel印刷.Visible = False
         MenuStrip1.Enabled = True
         TabControl1.Enabled = True

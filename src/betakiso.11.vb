@@ -101,14 +101,14 @@ Partial Public Class betakiso
                 h1 = (VB.Val(Text水平建物h3.Text) / 2) + Val(Text水平建物h4.Text)
                 ' Fix(h*1000+0.5)/1000 rounds half up to three decimals for positive h. For
                 ' example, 2.3456 becomes 2.346.
-                Text風圧軒張見付縦.Text = VB.Format(Fix(h1 * 1000 + 0.5) / 1000, lmt())
-                Text風圧軒張見付巾.Text = VB.Format(VB.Val(Text水平スラブL21.Text), lmt())
+                Text風圧軒張見付縦.Text = VB.Format(Fix(h1 * 1000 + 0.5) / 1000, ml.lmt())
+                Text風圧軒張見付巾.Text = VB.Format(VB.Val(Text水平スラブL21.Text), ml.lmt())
                 ' The width is read back from the formatted text, so the area uses the width as
                 ' displayed. The height h1 is not read back, so its unrounded value is used.
                 hw = VB.Val(Text風圧軒張見付巾.Text)
                 ' The area is rounded half up to two decimals. For example, 3.0 × 8.19 gives
                 ' 24.57.
-                Text風圧軒張見付面積.Text = VB.Format(Fix(h1 * hw * 100 + 0.5) / 100, kfa())
+                Text風圧軒張見付面積.Text = VB.Format(Fix(h1 * hw * 100 + 0.5) / 100, ml.kfa())
 
 
                 ' Only roof form 3 adds the full h4 on the eaves side. The other roof forms add
@@ -119,31 +119,31 @@ Partial Public Class betakiso
                     h1 = (VB.Val(Text水平建物h3.Text) / 2) + (Val(Text水平建物h4.Text) / 2)
                 End If
 
-                Text風圧軒桁見付縦.Text = VB.Format(Fix(h1 * 1000 + 0.5) / 1000, lmt())
-                Text風圧軒桁見付巾.Text = VB.Format(VB.Val(Text水平スラブL22.Text), lmt())
+                Text風圧軒桁見付縦.Text = VB.Format(Fix(h1 * 1000 + 0.5) / 1000, ml.lmt())
+                Text風圧軒桁見付巾.Text = VB.Format(VB.Val(Text水平スラブL22.Text), ml.lmt())
                 hw = VB.Val(Text風圧軒桁見付巾.Text)
-                Text風圧軒桁見付面積.Text = VB.Format(Fix(h1 * hw * 100 + 0.5) / 100, kfa())
+                Text風圧軒桁見付面積.Text = VB.Format(Fix(h1 * hw * 100 + 0.5) / 100, ml.kfa())
 
                 ' The second-floor height is the mean of h2 and h3 and is shared by both
                 ' directions.
                 h1 = (VB.Val(Text水平建物h2.Text) + VB.Val(Text水平建物h3.Text)) / 2
-                Text風圧2F張見付縦.Text = VB.Format(Fix(h1 * 1000 + 0.5) / 1000, lmt())
-                Text風圧2F桁見付縦.Text = VB.Format(Fix(h1 * 1000 + 0.5) / 1000, lmt())
-                Text風圧2F張見付巾.Text = VB.Format(VB.Val(Text水平スラブL11.Text), lmt())
+                Text風圧2F張見付縦.Text = VB.Format(Fix(h1 * 1000 + 0.5) / 1000, ml.lmt())
+                Text風圧2F桁見付縦.Text = VB.Format(Fix(h1 * 1000 + 0.5) / 1000, ml.lmt())
+                Text風圧2F張見付巾.Text = VB.Format(VB.Val(Text水平スラブL11.Text), ml.lmt())
                 hw = VB.Val(Text風圧2F張見付巾.Text)
-                Text風圧2F張見付面積.Text = VB.Format(Fix(h1 * hw * 100 + 0.5) / 100, kfa())
-                Text風圧2F桁見付巾.Text = VB.Format(VB.Val(Text水平スラブL12.Text), lmt())
+                Text風圧2F張見付面積.Text = VB.Format(Fix(h1 * hw * 100 + 0.5) / 100, ml.kfa())
+                Text風圧2F桁見付巾.Text = VB.Format(VB.Val(Text水平スラブL12.Text), ml.lmt())
                 hw = VB.Val(Text風圧2F桁見付巾.Text)
-                Text風圧2F桁見付面積.Text = VB.Format(Fix(h1 * hw * 100 + 0.5) / 100, kfa())
+                Text風圧2F桁見付面積.Text = VB.Format(Fix(h1 * hw * 100 + 0.5) / 100, ml.kfa())
 
             ElseIf Radio水平階数1.Checked = True Then
                 ' One storey: h2 takes the place of h3, and the widths come from L11 and L12
                 ' instead of L21 and L22.
                 h1 = (VB.Val(Text水平建物h2.Text) / 2) + Val(Text水平建物h4.Text)
-                Text風圧軒張見付縦.Text = VB.Format(Fix(h1 * 1000 + 0.5) / 1000, lmt())
-                Text風圧軒張見付巾.Text = VB.Format(VB.Val(Text水平スラブL11.Text), lmt())
+                Text風圧軒張見付縦.Text = VB.Format(Fix(h1 * 1000 + 0.5) / 1000, ml.lmt())
+                Text風圧軒張見付巾.Text = VB.Format(VB.Val(Text水平スラブL11.Text), ml.lmt())
                 hw = VB.Val(Text風圧軒張見付巾.Text)
-                Text風圧軒張見付面積.Text = VB.Format(Fix(h1 * hw * 100 + 0.5) / 100, kfa())
+                Text風圧軒張見付面積.Text = VB.Format(Fix(h1 * hw * 100 + 0.5) / 100, ml.kfa())
 
 
                 If Radio水平屋根形式3.Checked = True Then
@@ -152,10 +152,10 @@ Partial Public Class betakiso
                     h1 = (VB.Val(Text水平建物h2.Text) / 2) + (Val(Text水平建物h4.Text) / 2)
                 End If
 
-                Text風圧軒桁見付縦.Text = VB.Format(Fix(h1 * 1000 + 0.5) / 1000, lmt())
-                Text風圧軒桁見付巾.Text = VB.Format(VB.Val(Text水平スラブL12.Text), lmt())
+                Text風圧軒桁見付縦.Text = VB.Format(Fix(h1 * 1000 + 0.5) / 1000, ml.lmt())
+                Text風圧軒桁見付巾.Text = VB.Format(VB.Val(Text水平スラブL12.Text), ml.lmt())
                 hw = VB.Val(Text風圧軒桁見付巾.Text)
-                Text風圧軒桁見付面積.Text = VB.Format(Fix(h1 * hw * 100 + 0.5) / 100, kfa())
+                Text風圧軒桁見付面積.Text = VB.Format(Fix(h1 * hw * 100 + 0.5) / 100, ml.kfa())
             End If
 
         End If
@@ -229,7 +229,7 @@ Partial Public Class betakiso
         ' Val returns 0 for blank or non-numeric text, so this also stops an empty Z1 before the
         ' division by Zbk1 below.
         If Val(Label水平スラブZ1.Text) = 0 Then
-            MessageBox.Show(mlg("まず、基礎おさえからの長さを", "Z2　or　Z22(>0）"), msp(), MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.mlg("まず、基礎おさえからの長さを", "Z2　or　Z22(>0）"), ml.msp(), MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
             Exit Sub
         End If
         ' A two-storey building needs all four areas. A one-storey building needs only the
@@ -238,20 +238,20 @@ Partial Public Class betakiso
             ' Blank area fields read as 0 here. In entry mode the checkbox clears the areas, so
             ' this fails until they are typed in.
             If Val(Text風圧軒張見付面積.Text) = 0 Or Val(Text風圧2F張見付面積.Text) = 0 Then
-                MessageBox.Show(mlg("「軒桁見付面積」以外は計算ボタンを押して初めて結果は表示されます。別途入力して下さい", "「見付面積」入替にチェックが入っている場合は入力して下さい"), msp(), MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.mlg("「軒桁見付面積」以外は計算ボタンを押して初めて結果は表示されます。別途入力して下さい", "「見付面積」入替にチェックが入っている場合は入力して下さい"), ml.msp(), MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 Exit Sub
             End If
             If Val(Text風圧軒桁見付面積.Text) = 0 Or Val(Text風圧2F桁見付面積.Text) = 0 Then
-                MessageBox.Show(mlg("「軒桁見付面積」以外は計算ボタンを押して初めて結果は表示されます。別途入力して下さい", "「見付面積」入替にチェックが入っている場合は入力して下さい"), msp(), MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.mlg("「軒桁見付面積」以外は計算ボタンを押して初めて結果は表示されます。別途入力して下さい", "「見付面積」入替にチェックが入っている場合は入力して下さい"), ml.msp(), MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 Exit Sub
             End If
         ElseIf Radio水平階数1.Checked = True Then
             If Val(Text風圧軒張見付面積.Text) = 0 Then
-                MessageBox.Show(mlg("「軒桁見付面積」以外は計算ボタンを押して初めて結果は表示されます。別途入力して下さい", "「見付面積」入替にチェックが入っている場合は入力して下さい"), msp(), MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.mlg("「軒桁見付面積」以外は計算ボタンを押して初めて結果は表示されます。別途入力して下さい", "「見付面積」入替にチェックが入っている場合は入力して下さい"), ml.msp(), MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 Exit Sub
             End If
             If Val(Text風圧軒桁見付面積.Text) = 0 Then
-                MessageBox.Show(mlg("「軒桁見付面積」以外は計算ボタンを押して初めて結果は表示されます。別途入力して下さい", "「見付面積」入替にチェックが入っている場合は入力して下さい"), msp(), MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.mlg("「軒桁見付面積」以外は計算ボタンを押して初めて結果は表示されます。別途入力して下さい", "「見付面積」入替にチェックが入っている場合は入力して下さい"), ml.msp(), MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 Exit Sub
             End If
         End If
@@ -263,14 +263,14 @@ Partial Public Class betakiso
         SPw4 = VB.Fix(Q1 * shw4 * 100.0! + 0.9) / 100.0!
         SM2 = VB.Fix(SPw2 * Hk1 * 100.0! + 0.9) / 100.0!
         SM4 = VB.Fix(SPw4 * Hk1 * 100.0! + 0.9) / 100.0!
-        Label風圧軒張Pw.Text = VB.Format(SPw2, kfa())
-        Label風圧軒桁Pw.Text = VB.Format(SPw4, kfa())
-        Label風圧軒張M.Text = VB.Format(SM2, kfa())
-        Label風圧軒桁M.Text = VB.Format(SM4, kfa())
+        Label風圧軒張Pw.Text = VB.Format(SPw2, ml.kfa())
+        Label風圧軒桁Pw.Text = VB.Format(SPw4, ml.kfa())
+        Label風圧軒張M.Text = VB.Format(SM2, ml.kfa())
+        Label風圧軒桁M.Text = VB.Format(SM4, ml.kfa())
 
         ' For one storey, ΣM is the eaves-level moment alone.
-        Label風圧張ΣM.Text = VB.Format(SM2, kfa())
-        Label風圧桁ΣM.Text = VB.Format(SM4, kfa())
+        Label風圧張ΣM.Text = VB.Format(SM2, ml.kfa())
+        Label風圧桁ΣM.Text = VB.Format(SM4, ml.kfa())
 
         '2階での計算
 
@@ -279,15 +279,15 @@ Partial Public Class betakiso
             SPw3 = VB.Fix(Q2 * shw3 * 100.0! + 0.9) / 100.0!
             SM1 = VB.Fix(SPw1 * Hk2 * 100.0! + 0.9) / 100.0!
             SM3 = VB.Fix(SPw3 * Hk2 * 100.0! + 0.9) / 100.0!
-            Label風圧2F張Pw.Text = VB.Format(SPw1, kfa())
-            Label風圧2F桁Pw.Text = VB.Format(SPw3, kfa())
-            Label風圧2F張M.Text = VB.Format(SM1, kfa())
-            Label風圧2F桁M.Text = VB.Format(SM3, kfa())
+            Label風圧2F張Pw.Text = VB.Format(SPw1, ml.kfa())
+            Label風圧2F桁Pw.Text = VB.Format(SPw3, ml.kfa())
+            Label風圧2F張M.Text = VB.Format(SM1, ml.kfa())
+            Label風圧2F桁M.Text = VB.Format(SM3, ml.kfa())
 
             ' This adds the displayed, already rounded storey moments and replaces the
             ' single-storey total set above.
-            Label風圧張ΣM.Text = VB.Format(Val(Label風圧軒張M.Text) + Val(Label風圧2F張M.Text), kfa())
-            Label風圧桁ΣM.Text = VB.Format(Val(Label風圧軒桁M.Text) + Val(Label風圧2F桁M.Text), kfa())
+            Label風圧張ΣM.Text = VB.Format(Val(Label風圧軒張M.Text) + Val(Label風圧2F張M.Text), ml.kfa())
+            Label風圧桁ΣM.Text = VB.Format(Val(Label風圧軒桁M.Text) + Val(Label風圧2F桁M.Text), ml.kfa())
         End If
 
         ' ΣM is taken from the label text, so Wh is based on the formatted sum, not on SM1..SM4
@@ -297,8 +297,8 @@ Partial Public Class betakiso
 
         ' The divisor is applied after scaling by 100, then the result is rounded up. For example,
         ' ΣM 50.00 and Z 8.00 give 5000/8 = 625, plus 0.9 truncates to 625, so Wh is 6.25.
-        Label風圧張Whw1.Text = VB.Format(Fix((SMw1 * 100) / Zbk1 + 0.9) / 100, kfa())
-        Label風圧桁Whw2.Text = VB.Format(Fix((SMw2 * 100) / Zbk2 + 0.9) / 100, kfa())
+        Label風圧張Whw1.Text = VB.Format(Fix((SMw1 * 100) / Zbk1 + 0.9) / 100, ml.kfa())
+        Label風圧桁Whw2.Text = VB.Format(Fix((SMw2 * 100) / Zbk2 + 0.9) / 100, ml.kfa())
         Label水平採用Whw1.Text = Label風圧張Whw1.Text
         Label水平採用Whw2.Text = Label風圧桁Whw2.Text
 
@@ -328,7 +328,7 @@ Partial Public Class betakiso
     Private Sub Button地震せん断力複写_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button地震せん断力複写.Click
         If KeisanHoho = 11 Then
             If maincad.LabelＰeR層.Text = "" Then
-                MessageBox.Show(mlg("まず、『Ｐe』を計算して下さい", "bandingbox-pe-click"), msp(), MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.mlg("まず、『Ｐe』を計算して下さい", "bandingbox-pe-click"), ml.msp(), MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 Exit Sub
             End If
 
@@ -377,38 +377,38 @@ Partial Public Class betakiso
         Label水平採用Whe21.Text = ""
 
         If Val(Label水平スラブZ1.Text) = 0 Then
-            MessageBox.Show(mlg("まず、基礎おさえからの長さを", "Z2　or　Z22(>0）"), msp(), MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.mlg("まず、基礎おさえからの長さを", "Z2　or　Z22(>0）"), ml.msp(), MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
             Exit Sub
         End If
         If Radio水平階数2.Checked = True Then
             If Val(Text地震軒Qe.Text) = 0 Or Val(Text地震2FQe.Text) = 0 Then
-                MessageBox.Show(mlg("まず、Qeを入力してください", "Qe"), msp(), MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.mlg("まず、Qeを入力してください", "Qe"), ml.msp(), MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 Exit Sub
             End If
         ElseIf Radio水平階数1.Checked = True Then
             If Val(Text地震軒Qe.Text) = 0 Then
-                MessageBox.Show(mlg("まず、Qeを入力してください", "Qe"), msp(), MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.mlg("まず、Qeを入力してください", "Qe"), ml.msp(), MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 Exit Sub
             End If
         End If
 
         ' This uses the same round-up rule as the wind moments.
         SMe2 = VB.Fix(Qe1 * He1 * 100.0! + 0.9) / 100.0!
-        Label地震軒M.Text = VB.Format(SMe2, kfa())
-        Label地震ΣM.Text = VB.Format(SMe2, kfa())
+        Label地震軒M.Text = VB.Format(SMe2, ml.kfa())
+        Label地震ΣM.Text = VB.Format(SMe2, ml.kfa())
 
         If Radio水平階数2.Checked = True Then
             SMe1 = VB.Fix(Qe2 * He2 * 100.0! + 0.9) / 100.0!
-            Label地震2FM.Text = VB.Format(SMe1, kfa())
+            Label地震2FM.Text = VB.Format(SMe1, ml.kfa())
             ' The sum is taken from the formatted labels, so it adds the rounded storey moments.
-            Label地震ΣM.Text = VB.Format(Val(Label地震軒M.Text) + Val(Label地震2FM.Text), kfa())
+            Label地震ΣM.Text = VB.Format(Val(Label地震軒M.Text) + Val(Label地震2FM.Text), ml.kfa())
         End If
 
         SMe3 = Val(Label地震ΣM.Text)
 
         ' Whe1 uses Z1 and Whe2 uses Z2, with the same ΣM and the same rounding as the wind case.
-        Label地震張Whe1.Text = VB.Format(Fix((SMe3 * 100) / Zbk1 + 0.9) / 100, kfa())
-        Label地震桁Whe2.Text = VB.Format(VB.Fix((SMe3 * 100) / Zbk2 + 0.9) / 100, kfa())
+        Label地震張Whe1.Text = VB.Format(Fix((SMe3 * 100) / Zbk1 + 0.9) / 100, ml.kfa())
+        Label地震桁Whe2.Text = VB.Format(VB.Fix((SMe3 * 100) / Zbk2 + 0.9) / 100, ml.kfa())
         Label水平採用Whe1.Text = Label地震張Whe1.Text
         Label水平採用Whe2.Text = Label地震桁Whe2.Text
 

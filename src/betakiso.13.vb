@@ -34,16 +34,16 @@ Partial Public Class betakiso
         Label地震軒位置高.Text = ""
         Label風圧軒kz.Text = ""
         Label風圧軒CpeU.Text = ""
-        ' Unlike its neighbours, this label is reset to a kW value rather than to an empty string,
+        ' Unlike its neighbours, this label is reset to an ml value rather than to an empty string,
         ' as is the matching 2F label.
-        Label風圧軒CpeD.Text = kW.ΥΦ
+        Label風圧軒CpeD.Text = ml.ΥΦ
         Label風圧軒Cf.Text = ""
         Label風圧2F位置高1.Text = ""
         Label風圧2F位置高2.Text = ""
         Label地震2F位置高.Text = ""
         Label風圧2Fkz.Text = ""
         Label風圧2FCpeU.Text = ""
-        Label風圧2FCpeD.Text = kW.ΥΦ
+        Label風圧2FCpeD.Text = ml.ΥΦ
         Label風圧2FCf.Text = ""
         Text風圧軒張見付縦.Text = ""
         Text風圧軒張見付巾.Text = ""
@@ -128,8 +128,8 @@ Partial Public Class betakiso
 
         Radio接地圧1.Checked = True
         Text接地圧スラブ符号.Text = ""
-        ' The allowable bearing capacity goes back to a kW value, not to empty.
-        Text許容支持力度.Text = kW.kzp
+        ' The allowable bearing capacity goes back to an ml value, not to empty.
+        Text許容支持力度.Text = ml.kzp
 
         ' CheckedChanged fires only when the value actually changes. The short-term labels are
         ' therefore cleared below as well, for the case where the box was already unchecked.
@@ -158,28 +158,28 @@ Partial Public Class betakiso
     Private Sub 水平採用登録(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button水平採用保存.Click, Button水平採用保存2.Click
 
         'メッセージ
-        If Radio水平建物形式1.Checked = True And Label屋根タイプ.Text = kW.ΣΫ Then
-            MessageBox.Show(kW.ΥΣ, kW.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+        If Radio水平建物形式1.Checked = True And Label屋根タイプ.Text = ml.ΣΫ Then
+            MessageBox.Show(ml.ΥΣ, ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
             Return
-        ElseIf Radio水平建物形式2.Checked = True And Label屋根タイプ.Text = kW.ΣΪ Then
-            MessageBox.Show(kW.ΥΤ, kW.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+        ElseIf Radio水平建物形式2.Checked = True And Label屋根タイプ.Text = ml.ΣΪ Then
+            MessageBox.Show(ml.ΥΤ, ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
             Return
         End If
 
         ' An empty Wh means no adopted horizontal load exists yet, so there is nothing to save.
         If Label水平採用Wh.Text = "" Then
-            MessageBox.Show(kW.ΥΥ, kW.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.ΥΥ, ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
             Return
         End If
 
         ' The save routine runs only after this confirmation. ベタ基礎登録Chk is set only on Yes, and
         ' before the save.
-        Dim result As DialogResult = MessageBox.Show(kW.ΣΛ, kW.kfm, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
+        Dim result As DialogResult = MessageBox.Show(ml.ΣΛ, ml.kfm, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
 
         If result = DialogResult.Yes Then
             ベタ基礎登録Chk = True
 
-            Call 水平採用登録処理()
+            Call tab()
 
 
 
@@ -193,7 +193,7 @@ Partial Public Class betakiso
         Dim Bb As Integer = 0
 
         ' Button1 is Yes, so pressing Enter at this prompt confirms deletion.
-        Dim result As DialogResult = MessageBox.Show(kW.ΣΙ, kW.kfm, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
+        Dim result As DialogResult = MessageBox.Show(ml.ΣΙ, ml.kfm, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
 
         If result = DialogResult.Yes Then
             ベタ基礎登録Chk = True
@@ -203,6 +203,18 @@ Partial Public Class betakiso
 
         End If
 
+    End Sub
+
+    ''' <summary>
+    ''' Deletes the adopted horizontal load: every slot of Beta水平荷重 is emptied and the wind and
+    ''' seismic results on screen are cleared.
+    ''' </summary>
+    Private Sub 水平採用削除処理()
+        Dim Ba As Integer
+        For Ba = 0 To UBound(Beta水平荷重)
+            Beta水平荷重(Ba) = ""
+        Next
+        Call 風圧地震クリア()
     End Sub
 
     '-----------------------------------------------------------------------------------
@@ -418,33 +430,33 @@ Partial Public Class betakiso
         'メッセージ
         '符号
         If Textスラブ断面符号.Text = "" Then
-            MessageBox.Show(kW.sso, kW.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.sso, ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
             Return
         End If
 
         '辺長
         If Textスラブ断面短辺長.Text = "" Or Textスラブ断面長辺長.Text = "" Then
-            MessageBox.Show(kW.Σµ, kW.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.Σµ, ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
             Return
         ElseIf Val(Textスラブ断面短辺長.Text) < 10 Or Val(Textスラブ断面長辺長.Text) < 10 Then
-            MessageBox.Show(kW.ssp, kW.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.ssp, ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
             Return
         End If
 
         'スラブ厚
         If Textスラブ断面厚.Text = "" Then
-            MessageBox.Show(kW.ssq, kW.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.ssq, ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
             Return
         ElseIf Labelスラブ厚判定1.Text = "" Then
-            MessageBox.Show(kW.ΥΌ, kW.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.ΥΌ, ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
             Return
         End If
 
         If Textスラブ断面WL.Text = "" Then
-            MessageBox.Show(kW.ΥΎ, kW.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.ΥΎ, ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
             Return
         ElseIf Textスラブ断面Wh.Text = "" And Checkスラブ断面短期計算.Checked = True Then
-            MessageBox.Show(kW.ΥΏ, kW.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.ΥΏ, ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
             Return
         End If
 
@@ -454,21 +466,21 @@ Partial Public Class betakiso
             If スラ = 4 Then
 
                 If Text係数Mx2.Text = "" Or Text係数My1.Text = "" Or Text係数My2.Text = "" Then
-                    MessageBox.Show(kW.Υΐ, kW.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                    MessageBox.Show(ml.Υΐ, ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                     Return
                 End If
 
             ElseIf スラ = 5 Then
 
                 If Text係数Mx1.Text = "" Or Text係数Mx2.Text = "" Or Text係数My2.Text = "" Then
-                    MessageBox.Show(kW.Υΐ, kW.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                    MessageBox.Show(ml.Υΐ, ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                     Return
                 End If
 
             Else
 
                 If Text係数Mx1.Text = "" Or Text係数Mx2.Text = "" Or Text係数My1.Text = "" Or Text係数My2.Text = "" Then
-                    MessageBox.Show(kW.Υΐ, kW.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                    MessageBox.Show(ml.Υΐ, ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                     Return
                 End If
 
@@ -486,35 +498,35 @@ Partial Public Class betakiso
 
         '支持状況
         If Radioスラブ条件1.Checked = True Then
-            Labelスラブ断面支持.Text = kW.ΥΑ
+            Labelスラブ断面支持.Text = ml.ΥΑ
         ElseIf Radioスラブ条件2.Checked = True Then
-            Labelスラブ断面支持.Text = kW.ΥΒ
+            Labelスラブ断面支持.Text = ml.ΥΒ
         ElseIf Radioスラブ条件3.Checked = True Then
-            Labelスラブ断面支持.Text = kW.ΥΓ
+            Labelスラブ断面支持.Text = ml.ΥΓ
         ElseIf Radioスラブ条件4.Checked = True Then
-            Labelスラブ断面支持.Text = kW.ΥΔ
+            Labelスラブ断面支持.Text = ml.ΥΔ
         ElseIf Radioスラブ条件5.Checked = True Then
-            Labelスラブ断面支持.Text = kW.ΥΕ
+            Labelスラブ断面支持.Text = ml.ΥΕ
         ElseIf Radioスラブ条件6.Checked = True Then
-            Labelスラブ断面支持.Text = kW.ΥΖ
+            Labelスラブ断面支持.Text = ml.ΥΖ
         ElseIf Radioスラブ条件7.Checked = True Then
-            Labelスラブ断面支持.Text = kW.ΥΗ
+            Labelスラブ断面支持.Text = ml.ΥΗ
         ElseIf Radioスラブ条件8.Checked = True Then
-            Labelスラブ断面支持.Text = kW.ΥΘ
+            Labelスラブ断面支持.Text = ml.ΥΘ
         ElseIf Radioスラブ条件9.Checked = True Then
-            Labelスラブ断面支持.Text = kW.ΥΙ
+            Labelスラブ断面支持.Text = ml.ΥΙ
         ElseIf Radioスラブ条件10.Checked = True Then
-            Labelスラブ断面支持.Text = kW.ΥΚ
+            Labelスラブ断面支持.Text = ml.ΥΚ
         End If
 
         '基礎スラブの場合
         If Ba < 15 Then
-            MessageBox.Show(kW.ΥΛ, kW.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.ΥΛ, ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
             Return
         ElseIf Radioスラブ配筋1.Checked Then
             If Ba >= 20 Then
                 Dim result As DialogResult
-                result = MessageBox.Show(kW.ΥΜ, kW.kfm, MessageBoxButtons.YesNo, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                result = MessageBox.Show(ml.ΥΜ, ml.kfm, MessageBoxButtons.YesNo, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                 If result = vbYes Then
                     Radioスラブ配筋2.Checked = True
                     Return
@@ -526,12 +538,12 @@ Partial Public Class betakiso
             Textスラブ断面d2.Text = Val(Textスラブ断面厚.Text) / 2
             Textスラブ断面d3.Text = Val(Textスラブ断面厚.Text) / 2
             Textスラブ断面d4.Text = Val(Textスラブ断面厚.Text) / 2
-            MessageBox.Show(kW.ΥΞ, kW.ғ, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.ΥΞ, ml.ғ, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
         ElseIf Radioスラブ配筋2.Checked Then
             ' Double reinforcement at exactly 15 is refused by switching back to single and
             ' returning; 16 to 19 pass. Below 15 was already rejected above.
             If Ba = 15 Then
-                MessageBox.Show(kW.ΥΟ, kW.ғ, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.ΥΟ, ml.ғ, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                 Radioスラブ配筋1.Checked = True
                 Return
             End If
@@ -541,14 +553,14 @@ Partial Public Class betakiso
             Textスラブ断面d2.Text = Val(Textスラブ断面厚.Text) - 7
             Textスラブ断面d3.Text = Val(Textスラブ断面厚.Text) - 7
             Textスラブ断面d4.Text = Val(Textスラブ断面厚.Text) - 7
-            MessageBox.Show(kW.ΥΠ, kW.ғ, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.ΥΠ, ml.ғ, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
         End If
 
         'jの丸め
-        Labelスラブ断面j1.Text = Format(Fix(Val(Textスラブ断面d1.Text) * 0.875 * 100) / 100, kW.kfa)
-        Labelスラブ断面j2.Text = Format(Fix(Val(Textスラブ断面d2.Text) * 0.875 * 100) / 100, kW.kfa)
-        Labelスラブ断面j3.Text = Format(Fix(Val(Textスラブ断面d3.Text) * 0.875 * 100) / 100, kW.kfa)
-        Labelスラブ断面j4.Text = Format(Fix(Val(Textスラブ断面d4.Text) * 0.875 * 100) / 100, kW.kfa)
+        Labelスラブ断面j1.Text = Format(Fix(Val(Textスラブ断面d1.Text) * 0.875 * 100) / 100, ml.kfa)
+        Labelスラブ断面j2.Text = Format(Fix(Val(Textスラブ断面d2.Text) * 0.875 * 100) / 100, ml.kfa)
+        Labelスラブ断面j3.Text = Format(Fix(Val(Textスラブ断面d3.Text) * 0.875 * 100) / 100, ml.kfa)
+        Labelスラブ断面j4.Text = Format(Fix(Val(Textスラブ断面d4.Text) * 0.875 * 100) / 100, ml.kfa)
 
         '入力データを表示欄に反映
         Labelスラブ断面符号.Text = Textスラブ断面符号.Text
@@ -556,9 +568,9 @@ Partial Public Class betakiso
         Labelスラブ断面長辺長.Text = Textスラブ断面長辺長.Text
         Labelスラブ断面厚.Text = Textスラブ断面厚.Text
 
-        Call スラブ断面データセーブ()
+        Call Settejia2L()
 
-        MessageBox.Show(kW.ΥΡ, kW.ғ, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+        MessageBox.Show(ml.ΥΡ, ml.ғ, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
 
         Return
 

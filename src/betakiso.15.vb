@@ -24,65 +24,65 @@ Partial Public Class betakiso
         Dim m As Single = 0
 
         'X方向
-        If Trim(Comboスラブ断面鉄筋1.Text) = message.鉄筋名1 Then
+        If Trim(Comboスラブ断面鉄筋1.Text) = ml.ΤҚ Then
             M1 = 0.713
-        ElseIf Trim(Comboスラブ断面鉄筋1.Text) = message.鉄筋名2 Then
+        ElseIf Trim(Comboスラブ断面鉄筋1.Text) = ml.ΥЧ Then
             M1 = 0.991
-        ElseIf Trim(Comboスラブ断面鉄筋1.Text) = message.鉄筋名3 Then
+        ElseIf Trim(Comboスラブ断面鉄筋1.Text) = ml.ΣΞ Then
             M1 = 1.27
-        ElseIf Trim(Comboスラブ断面鉄筋1.Text) = message.鉄筋名4 Then
+        ElseIf Trim(Comboスラブ断面鉄筋1.Text) = ml.ΥЦ Then
             M1 = 1.625
-        ElseIf Trim(Comboスラブ断面鉄筋1.Text) = message.鉄筋名5 Then
+        ElseIf Trim(Comboスラブ断面鉄筋1.Text) = ml.ttz Then
             M1 = 1.98
-        ElseIf Trim(Comboスラブ断面鉄筋1.Text) = message.鉄筋名6 Then
+        ElseIf Trim(Comboスラブ断面鉄筋1.Text) = ml.ΥШ Then
             M1 = 2.415
-        ElseIf Trim(Comboスラブ断面鉄筋1.Text) = message.鉄筋名7 Then
+        ElseIf Trim(Comboスラブ断面鉄筋1.Text) = ml.ΥЩ Then
             M1 = 2.85
         End If
-        If Trim(Comboスラブ断面鉄筋2.Text) = message.鉄筋名1 Then
+        If Trim(Comboスラブ断面鉄筋2.Text) = ml.ΤҚ Then
             M2 = 0.713
-        ElseIf Trim(Comboスラブ断面鉄筋2.Text) = message.鉄筋名2 Then
+        ElseIf Trim(Comboスラブ断面鉄筋2.Text) = ml.ΥЧ Then
             M2 = 0.991
-        ElseIf Trim(Comboスラブ断面鉄筋2.Text) = message.鉄筋名3 Then
+        ElseIf Trim(Comboスラブ断面鉄筋2.Text) = ml.ΣΞ Then
             M2 = 1.27
-        ElseIf Trim(Comboスラブ断面鉄筋2.Text) = message.鉄筋名4 Then
+        ElseIf Trim(Comboスラブ断面鉄筋2.Text) = ml.ΥЦ Then
             M2 = 1.625
-        ElseIf Trim(Comboスラブ断面鉄筋2.Text) = message.鉄筋名5 Then
+        ElseIf Trim(Comboスラブ断面鉄筋2.Text) = ml.ttz Then
             M2 = 1.98
-        ElseIf Trim(Comboスラブ断面鉄筋2.Text) = message.鉄筋名6 Then
+        ElseIf Trim(Comboスラブ断面鉄筋2.Text) = ml.ΥШ Then
             M2 = 2.415
-        ElseIf Trim(Comboスラブ断面鉄筋2.Text) = message.鉄筋名7 Then
+        ElseIf Trim(Comboスラブ断面鉄筋2.Text) = ml.ΥЩ Then
             M2 = 2.85
         End If
         'Y方向
-        If Trim(Comboスラブ断面鉄筋3.Text) = message.鉄筋名1 Then
+        If Trim(Comboスラブ断面鉄筋3.Text) = ml.ΤҚ Then
             M3 = 0.713
-        ElseIf Trim(Comboスラブ断面鉄筋3.Text) = message.鉄筋名2 Then
+        ElseIf Trim(Comboスラブ断面鉄筋3.Text) = ml.ΥЧ Then
             M3 = 0.991
-        ElseIf Trim(Comboスラブ断面鉄筋3.Text) = message.鉄筋名3 Then
+        ElseIf Trim(Comboスラブ断面鉄筋3.Text) = ml.ΣΞ Then
             M3 = 1.27
-        ElseIf Trim(Comboスラブ断面鉄筋3.Text) = message.鉄筋名4 Then
+        ElseIf Trim(Comboスラブ断面鉄筋3.Text) = ml.ΥЦ Then
             M3 = 1.625
-        ElseIf Trim(Comboスラブ断面鉄筋3.Text) = message.鉄筋名5 Then
+        ElseIf Trim(Comboスラブ断面鉄筋3.Text) = ml.ttz Then
             M3 = 1.98
-        ElseIf Trim(Comboスラブ断面鉄筋3.Text) = message.鉄筋名6 Then
+        ElseIf Trim(Comboスラブ断面鉄筋3.Text) = ml.ΥШ Then
             M3 = 2.415
-        ElseIf Trim(Comboスラブ断面鉄筋3.Text) = message.鉄筋名7 Then
+        ElseIf Trim(Comboスラブ断面鉄筋3.Text) = ml.ΥЩ Then
             M3 = 2.85
         End If
-        If Trim(Comboスラブ断面鉄筋4.Text) = message.鉄筋名1 Then
+        If Trim(Comboスラブ断面鉄筋4.Text) = ml.ΤҚ Then
             M4 = 0.713
-        ElseIf Trim(Comboスラブ断面鉄筋4.Text) = message.鉄筋名2 Then
+        ElseIf Trim(Comboスラブ断面鉄筋4.Text) = ml.ΥЧ Then
             M4 = 0.991
-        ElseIf Trim(Comboスラブ断面鉄筋4.Text) = message.鉄筋名3 Then
+        ElseIf Trim(Comboスラブ断面鉄筋4.Text) = ml.ΣΞ Then
             M4 = 1.27
-        ElseIf Trim(Comboスラブ断面鉄筋4.Text) = message.鉄筋名4 Then
+        ElseIf Trim(Comboスラブ断面鉄筋4.Text) = ml.ΥЦ Then
             M4 = 1.625
-        ElseIf Trim(Comboスラブ断面鉄筋4.Text) = message.鉄筋名5 Then
+        ElseIf Trim(Comboスラブ断面鉄筋4.Text) = ml.ttz Then
             M4 = 1.98
-        ElseIf Trim(Comboスラブ断面鉄筋4.Text) = message.鉄筋名6 Then
+        ElseIf Trim(Comboスラブ断面鉄筋4.Text) = ml.ΥШ Then
             M4 = 2.415
-        ElseIf Trim(Comboスラブ断面鉄筋4.Text) = message.鉄筋名7 Then
+        ElseIf Trim(Comboスラブ断面鉄筋4.Text) = ml.ΥЩ Then
             M4 = 2.85
         End If
         ' A blank, non-numeric or non-positive at blanks the spacing rather than dividing by zero.
@@ -132,20 +132,20 @@ Partial Public Class betakiso
         ' cleared above.
         If m = 0 Then
         ElseIf m < 100 Then
-            Textスラブ断面設計1.Text = message.配筋案1
-            Textスラブ断面設計2.Text = message.配筋案1
+            Textスラブ断面設計1.Text = ml.配筋案1
+            Textスラブ断面設計2.Text = ml.配筋案1
         ElseIf m < 150 Then
-            Textスラブ断面設計1.Text = message.配筋案2
-            Textスラブ断面設計2.Text = message.配筋案2
+            Textスラブ断面設計1.Text = ml.配筋案2
+            Textスラブ断面設計2.Text = ml.配筋案2
         ElseIf m < 200 Then
-            Textスラブ断面設計1.Text = message.配筋案3
-            Textスラブ断面設計2.Text = message.配筋案3
+            Textスラブ断面設計1.Text = ml.配筋案3
+            Textスラブ断面設計2.Text = ml.配筋案3
         ElseIf m < 250 Then
-            Textスラブ断面設計1.Text = message.配筋案4
-            Textスラブ断面設計2.Text = message.配筋案4
+            Textスラブ断面設計1.Text = ml.配筋案4
+            Textスラブ断面設計2.Text = ml.配筋案4
         Else
-            Textスラブ断面設計1.Text = message.配筋案5
-            Textスラブ断面設計2.Text = message.配筋案5
+            Textスラブ断面設計1.Text = ml.配筋案5
+            Textスラブ断面設計2.Text = ml.配筋案5
         End If
         ' Reset so the Y choice never carries over the X minimum.
         m = 0
@@ -159,20 +159,20 @@ Partial Public Class betakiso
         End If
         If m = 0 Then
         ElseIf m < 100 Then
-            Textスラブ断面設計3.Text = message.配筋案1
-            Textスラブ断面設計4.Text = message.配筋案1
+            Textスラブ断面設計3.Text = ml.配筋案1
+            Textスラブ断面設計4.Text = ml.配筋案1
         ElseIf m < 150 Then
-            Textスラブ断面設計3.Text = message.配筋案2
-            Textスラブ断面設計4.Text = message.配筋案2
+            Textスラブ断面設計3.Text = ml.配筋案2
+            Textスラブ断面設計4.Text = ml.配筋案2
         ElseIf m < 200 Then
-            Textスラブ断面設計3.Text = message.配筋案3
-            Textスラブ断面設計4.Text = message.配筋案3
+            Textスラブ断面設計3.Text = ml.配筋案3
+            Textスラブ断面設計4.Text = ml.配筋案3
         ElseIf m < 250 Then
-            Textスラブ断面設計3.Text = message.配筋案4
-            Textスラブ断面設計4.Text = message.配筋案4
+            Textスラブ断面設計3.Text = ml.配筋案4
+            Textスラブ断面設計4.Text = ml.配筋案4
         Else
-            Textスラブ断面設計3.Text = message.配筋案5
-            Textスラブ断面設計4.Text = message.配筋案5
+            Textスラブ断面設計3.Text = ml.配筋案5
+            Textスラブ断面設計4.Text = ml.配筋案5
         End If
 
     End Sub
@@ -185,61 +185,61 @@ Partial Public Class betakiso
     Private Sub Buttonスラブ断面複写_Click(sender As System.Object, e As System.EventArgs) Handles Buttonスラブ断面複写.Click
 
         ' Shown on every click, before any source field is checked.
-        MessageBox.Show(message.Msg複写確認, 確認, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+        MessageBox.Show(ml.Msg複写確認, ml.ғ, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
 
         ' The method and the building-weight check choose between the two pairs of source fields.
         ' Kaidate other than 0 or 1 copies nothing but still clears the results.
         If KeisanHoho = 11 And 建物重量選択Chk Then
             If Kaidate = 0 Then
                 If My.Forms.maincad.Text地耐力上屋平家.Text = "" Then
-                    MessageBox.Show(message.Msg地耐力未入力, 警告, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                    MessageBox.Show(ml.suu, ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                     Exit Sub
                 End If
-                Textスラブ断面WL.Text = Format(Val(My.Forms.maincad.Text地耐力上屋平家.Text), c0_単位)
+                Textスラブ断面WL.Text = Format(Val(My.Forms.maincad.Text地耐力上屋平家.Text), ml.kfa)
             ElseIf Kaidate = 1 Then
                 If My.Forms.maincad.Text地耐力上屋その他.Text = "" Then
-                    MessageBox.Show(message.Msg地耐力未入力, 警告, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                    MessageBox.Show(ml.suu, ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                     Exit Sub
                 End If
                 If bhx = True Then
                     bhx = False
-                    Textスラブ断面WL.Text = Format(Val(My.Forms.maincad.Text地耐力上屋その他.Text), c0_単位)
+                    Textスラブ断面WL.Text = Format(Val(My.Forms.maincad.Text地耐力上屋その他.Text), ml.kfa)
                     ' The confirmation appears only when the copied value is nonzero, because Val
                     ' of an empty field gives 0.
                     If Val(Textスラブ断面WL.Text) > 0 Then
-                        MessageBox.Show(message.Msgその他複写, 確認, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                        MessageBox.Show(ml.Msgその他複写, ml.ғ, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                     End If
                 Else
                     bhx = True
-                    Textスラブ断面WL.Text = Format(Val(My.Forms.maincad.Text地耐力上屋平家.Text), c0_単位)
+                    Textスラブ断面WL.Text = Format(Val(My.Forms.maincad.Text地耐力上屋平家.Text), ml.kfa)
                     If Val(Textスラブ断面WL.Text) > 0 Then
-                        MessageBox.Show(message.Msg平家複写, 確認, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                        MessageBox.Show(ml.Msg平家複写, ml.ғ, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                     End If
                 End If
             End If
         Else
             If Kaidate = 0 Then
                 If My.Forms.maincad.Text簡地耐力上屋平家.Text = "" Then
-                    MessageBox.Show(message.Msg簡地耐力未入力, 警告, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                    MessageBox.Show(ml.suv, ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                     Exit Sub
                 End If
-                Textスラブ断面WL.Text = Format(Val(My.Forms.maincad.Text簡地耐力上屋平家.Text), c0_単位)
+                Textスラブ断面WL.Text = Format(Val(My.Forms.maincad.Text簡地耐力上屋平家.Text), ml.kfa)
             ElseIf Kaidate = 1 Then
                 If My.Forms.maincad.Text簡地耐力上屋その他.Text = "" Then
-                    MessageBox.Show(message.Msg簡地耐力未入力, 警告, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                    MessageBox.Show(ml.suv, ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                     Exit Sub
                 End If
                 If bhx = True Then
                     bhx = False
-                    Textスラブ断面WL.Text = Format(Val(My.Forms.maincad.Text簡地耐力上屋その他.Text), c0_単位)
+                    Textスラブ断面WL.Text = Format(Val(My.Forms.maincad.Text簡地耐力上屋その他.Text), ml.kfa)
                     If Val(Textスラブ断面WL.Text) > 0 Then
-                        MessageBox.Show(message.Msgその他複写, 確認, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                        MessageBox.Show(ml.Msgその他複写, ml.ғ, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                     End If
                 Else
                     bhx = True
-                    Textスラブ断面WL.Text = Format(Val(My.Forms.maincad.Text簡地耐力上屋平家.Text), c0_単位)
+                    Textスラブ断面WL.Text = Format(Val(My.Forms.maincad.Text簡地耐力上屋平家.Text), ml.kfa)
                     If Val(Textスラブ断面WL.Text) > 0 Then
-                        MessageBox.Show(message.Msg平家複写, 確認, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                        MessageBox.Show(ml.Msg平家複写, ml.ғ, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                     End If
                 End If
             End If
@@ -289,18 +289,18 @@ Partial Public Class betakiso
 
         ' A zero in element 63 means the horizontal load has not been calculated yet.
         If Val(Beta水平荷重(63)) = 0 Then
-            MessageBox.Show(message.Msg水平荷重未計算, 警告, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.Msg水平荷重未計算, ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
         Else
             ' An empty or zero Wh is a first copy and needs no confirmation.
             If Val(Textスラブ断面Wh.Text) = 0 Then
             ElseIf Val(Beta水平荷重(63)) <> Val(Textスラブ断面Wh.Text) Then
-                If MessageBox.Show(message.Msg水平荷重変更確認, 警告, MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.OK Then
+                If MessageBox.Show(ml.Msg水平荷重変更確認, ml.ª, MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.OK Then
 
                 Else
                     Exit Sub
                 End If
             Else
-                MessageBox.Show(message.Msg水平荷重同一, 確認, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.Msg水平荷重同一, ml.ғ, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                 Exit Sub
             End If
 
@@ -343,8 +343,8 @@ Partial Public Class betakiso
 
             ' Setting Wh fires its TextChanged handler, which writes an unformatted sum. The next
             ' line must come after it to replace that sum with the formatted one.
-            Textスラブ断面Wh.Text = Format(Val(Beta水平荷重(63)), c0_単位)
-            Labelスラブ断面WWS.Text = Format(Val(Textスラブ断面WL.Text) + Val(Beta水平荷重(63)), c0_単位)
+            Textスラブ断面Wh.Text = Format(Val(Beta水平荷重(63)), ml.kfa)
+            Labelスラブ断面WWS.Text = Format(Val(Textスラブ断面WL.Text) + Val(Beta水平荷重(63)), ml.kfa)
         End If
 
     End Sub

@@ -423,7 +423,7 @@ Partial Public Class betakiso
         End If
 
 Line1:
-        Call taj()
+        Call Settejia1()
 
     End Sub
 

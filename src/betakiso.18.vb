@@ -424,9 +424,9 @@ Partial Public Class betakiso
         MessageBoxButtons.YesNo, MessageBoxIcon.Question, _
         MessageBoxDefaultButton.Button1)
 
-        ' Settejia5L runs only after all four checks pass and the user confirms.
+        ' tal runs only after all four checks pass and the user confirms.
         If msgstr = Windows.Forms.DialogResult.Yes Then
-            Settejia5L()
+            tal()
         End If
 
     End Sub

@@ -8,8 +8,7 @@ Partial Public Class betakiso
 
     Private bje As Integer
     ''' <summary>
-    ''' This one handler also runs on FormClosing and on every PrintPage, so everything below is
-    ''' repeated at close and for each printed page, not only at load.
+    ''' Sets up the form once, when it loads.
     ''' </summary>
     Private Sub 基礎_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim partSum As Single = 0
@@ -78,14 +77,14 @@ Partial Public Class betakiso
         Picture基礎梁支持50.Top = 60
         Picture基礎梁支持50.Left = 30
         Combo風圧粗度風速.Items.Add(ΥΧ)
-        Combo風圧粗度風速.Items.Add(ΥН)
-        Combo風圧粗度風速.Items.Add(ΥО)
-        Combo風圧粗度風速.Items.Add(ΥП)
-        Combo風圧粗度風速.Items.Add(ΥР)
-        Combo風圧粗度風速.Items.Add(ΥС)
-        Combo風圧粗度風速.Items.Add(ΥТ)
-        Combo風圧粗度風速.Items.Add(ΥУ)
-        Combo風圧粗度風速.Items.Add(ΥФ)
+        Combo風圧粗度風速.Items.Add(ml.ΥН)
+        Combo風圧粗度風速.Items.Add(ml.ΥО)
+        Combo風圧粗度風速.Items.Add(ml.ΥП)
+        Combo風圧粗度風速.Items.Add(ml.ΥР)
+        Combo風圧粗度風速.Items.Add(ml.ΥС)
+        Combo風圧粗度風速.Items.Add(ml.ΥТ)
+        Combo風圧粗度風速.Items.Add(ml.ΥУ)
+        Combo風圧粗度風速.Items.Add(ml.ΥФ)
         Comboスラブ断面鉄筋強度.Items.Add(Τҗ)
         Comboスラブ断面鉄筋強度.Items.Add(ΤӘ)
         Comboスラブ断面鉄筋強度.Items.Add(Τә)
@@ -141,7 +140,7 @@ Partial Public Class betakiso
         Combo基礎梁主筋.Items.Add(ΣΞ)
         Combo基礎梁主筋.Items.Add(ttz)
         Combo基礎梁主筋.Items.Add(ΥЩ)
-        Combo基礎梁主筋.Items.Add(ΥЪ)
+        Combo基礎梁主筋.Items.Add(ml.ΥЪ)
         Combo基礎梁主筋.Text = ΣΞ()
         Combo基礎梁STP.Items.Add(ΤҚ)
         Combo基礎梁STP.Items.Add(ΣΞ)
@@ -231,9 +230,9 @@ Partial Public Class betakiso
             Button耐風耐震時計算.Visible = False
         End If
         If FormNameChk = False Then
-            Me.Text = ΥЫ() & Komoku(0)
+            Me.Text = ml.ΥЫ() & Komoku(0)
         Else
-            Me.Text = ΥЫ() & FileName
+            Me.Text = ml.ΥЫ() & FileName
         End If
         ' bih stays True while saved values are put back on screen, and is cleared once restoring
         ' ends.
@@ -241,9 +240,9 @@ Partial Public Class betakiso
         ' Val of an empty slot is 0, so slot 63 unset or cleared means nothing was saved, and the
         ' initial screen is shown.
         If Val(Beta水平荷重(63)) = 0 Then
-            Call 基礎_初期画面表示()
+            Call taf()
         Else
-            Call 基礎_水平荷重()
+            Call tad()
             ' Kaidate 1 checks slots 56 and 58 against the main screen's PeR and Pe2 labels, and
             ' Kaidate 0 checks slot 56 only. Any other Kaidate skips the check. A match jumps to
             ' L1 with no prompt.
@@ -264,7 +263,7 @@ Partial Public Class betakiso
             End If
             ' OK clears the seismic fields and slots 56–63. With slot 63 empty, the next load
             ' takes the initial-screen path. Cancel keeps the stored values.
-            If MessageBox.Show(ΥЬ(), ª(), MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.OK Then
+            If MessageBox.Show(ml.ΥЬ(), ª(), MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.OK Then
                 Text地震軒Qe.Text = ""
                 Label地震軒M.Text = ""
                 Text地震2FQe.Text = ""
@@ -298,7 +297,7 @@ L1:
                 total = Val(Beta水平荷重(14))
                 If total = partSum Then
                 Else
-                    MessageBox.Show(ΥЭ(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                    MessageBox.Show(ml.ΥЭ(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                     Beta水平荷重(14) = "" '合計 Ｗh(Ｗh15)にエラーがある場合、一旦、リセットする
                     Label水平建物Σh.Text = "" '合計 Ｗh(Ｗh15)にエラーがある場合、一旦、リセットする
                 End If
@@ -314,11 +313,11 @@ L1:
             Label59.Visible = False
             Label接地圧重量合計2.Visible = False
             GroupBox30.Enabled = False
-            Label229.Text = ΥЮ()
-            Label236.Text = ΥЯ()
+            Label229.Text = ml.ΥЮ()
+            Label236.Text = ml.ΥЯ()
         ElseIf Kaidate = 1 Then
             Radio水平階数2.Checked = True
-            GroupBox22.Text = Υа()
+            GroupBox22.Text = ml.Υа()
             ' KeisanHoho 11 with building weight selected reads the 地耐力 boxes. Every other case
             ' reads the 簡地耐力 boxes.
             If KeisanHoho = 11 And 建物重量選択Chk = True Then        '学会N&S比較　KeisanHoho=11
@@ -341,7 +340,7 @@ L1:
         Else
             ' Any Kaidate other than 0 or 1 gets only this notice, and no storey radio button is
             ' set.
-            MessageBox.Show(Υб(), ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.Υб(), ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
         End If
         ' The saved weights in rows 0–5 are compared with the main screen. A row is checked only
         ' when both values are positive. The first mismatch shows one warning and jumps to L8, so
@@ -353,7 +352,7 @@ L1:
                     If Val(Beta接地圧(i, 3)) > 0 And Val(maincad.Text地耐力上屋平家.Text) > 0 Then
                         If Val(Beta接地圧(i, 3)) = Val(maincad.Text地耐力上屋平家.Text) Then
                         Else
-                            MessageBox.Show(Υв(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                            MessageBox.Show(ml.Υв(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                             GoTo L8
                         End If
                     End If
@@ -364,14 +363,14 @@ L1:
                     If Val(Beta接地圧(i, 3)) > 0 And Val(maincad.Text地耐力上屋その他.Text) > 0 Then
                         If Val(Beta接地圧(i, 3)) = Val(maincad.Text地耐力上屋その他.Text) Then
                         Else
-                            MessageBox.Show(Υв(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                            MessageBox.Show(ml.Υв(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                             GoTo L8
                         End If
                     End If
                     If Val(Beta接地圧(i, 4)) > 0 And Val(maincad.Text地耐力上屋平家.Text) > 0 Then
                         If Val(Beta接地圧(i, 4)) = Val(maincad.Text地耐力上屋平家.Text) Then
                         Else
-                            MessageBox.Show(Υв(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                            MessageBox.Show(ml.Υв(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                             GoTo L8
                         End If
                     End If
@@ -384,7 +383,7 @@ L1:
                     If Val(Beta接地圧(i, 3)) > 0 And Val(maincad.Text簡地耐力上屋平家.Text) > 0 Then
                         If Val(Beta接地圧(i, 3)) = Val(maincad.Text簡地耐力上屋平家.Text) Then
                         Else
-                            MessageBox.Show(Υг(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                            MessageBox.Show(ml.Υг(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                             GoTo L8
                         End If
                     End If
@@ -394,14 +393,14 @@ L1:
                     If Val(Beta接地圧(i, 3)) > 0 And Val(maincad.Text簡地耐力上屋その他.Text) > 0 Then
                         If Val(Beta接地圧(i, 3)) = Val(maincad.Text簡地耐力上屋その他.Text) Then
                         Else
-                            MessageBox.Show(Υг(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                            MessageBox.Show(ml.Υг(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                             GoTo L8
                         End If
                     End If
                     If Val(Beta接地圧(i, 4)) > 0 And Val(maincad.Text簡地耐力上屋平家.Text) > 0 Then
                         If Val(Beta接地圧(i, 4)) = Val(maincad.Text簡地耐力上屋平家.Text) Then
                         Else
-                            MessageBox.Show(Υг(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                            MessageBox.Show(ml.Υг(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                             GoTo L8
                         End If
                     End If
@@ -414,7 +413,7 @@ L8:
         ' Warns only when TaiHuTokyu is 2 and slot 17 holds a positive value that differs from
         ' WKijunHusoku.
         If TaiHuTokyu = 2 And Val(Beta水平荷重(17)) > 0 And WKijunHusoku <> Val(Beta水平荷重(17)) Then
-            MessageBox.Show(Υд(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.Υд(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
         End If
     End Sub
 

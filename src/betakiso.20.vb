@@ -5,7 +5,7 @@ Partial Public Class betakiso
     ''' Runs on every tab switch. It first uses bje, the tab being left, to offer saving any edits,
     ''' then sets bje to the new tab and checks that tab's stored loads against the main drawing.
     ''' </summary>
-    Private Sub Y(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Y(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
         Dim i As Integer = 0
         並替ToolStripMenuItem.Enabled = True
         複写ToolStripMenuItem.Enabled = True
@@ -15,15 +15,15 @@ Partial Public Class betakiso
             ' Val compares the values as numbers. "1.0" and "1" match, and a blank field counts as
             ' 0, so a blank label against a stored "0" is not treated as a change.
             If (Val(mh.Beta接地圧(bjf, 12)) <> Val(Label接地圧長期σ1.Text)) Or (Val(mh.Beta接地圧(bjf, 13)) <> Val(Label接地圧短期σ1.Text)) Or (Val(mh.Beta接地圧(bjf, 16)) <> Val(Label接地圧長期σ2.Text)) Or (Val(mh.Beta接地圧(bjf, 17)) <> Val(Label接地圧短期σ2.Text)) Then
-                ' Yes saves through taj. No leaves the stored values as they are and moves on.
+                ' Yes saves through Settejia1. No leaves the stored values as they are and moves on.
                 If MessageBox.Show(ml.Τѓ(), ml.kfm(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
-                    Call taj()
+                    Call Settejia1()
                 End If
             End If
         ElseIf (bje = 2) Then
             If (Val(mh.Betaスラブ(bjg, 48)) <> Val(Labelスラブ断面計算1.Text)) Or (Val(mh.Betaスラブ(bjg, 49)) <> Val(Labelスラブ断面計算2.Text)) Or (Val(mh.Betaスラブ(bjg, 50)) <> Val(Labelスラブ断面計算3.Text)) Or (Val(mh.Betaスラブ(bjg, 51)) <> Val(Labelスラブ断面計算4.Text)) Or (Val(mh.Betaスラブ(bjg, 52)) <> Val(Textスラブ断面設計1.Text)) Or (Val(mh.Betaスラブ(bjg, 53)) <> Val(Textスラブ断面設計2.Text)) Or (Val(mh.Betaスラブ(bjg, 54)) <> Val(Textスラブ断面設計3.Text)) Or (Val(mh.Betaスラブ(bjg, 55)) <> Val(Textスラブ断面設計4.Text)) Then
                 If MessageBox.Show(ml.Τє(), ml.kfm(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
-                    Call tak()
+                    Call Settejia2L()
                 End If
             End If
         ElseIf (bje = 3) Then
@@ -61,7 +61,7 @@ Partial Public Class betakiso
             ' compared as numbers.
             If (Text人通口符号.Text <> mh.Beta人通口(bik, 0)) Or (Val(Text人通口配筋距離1.Text) <> Val(mh.Beta人通口(bik, 7))) Or (Val(Text人通口配筋本数1.Text) <> Val(mh.Beta人通口(bik, 9))) Or (Val(Label人通口配筋断面積1.Text) <> Val(mh.Beta人通口(bik, 13))) Or (Val(Label人通口配筋必要断面積1.Text) <> Val(mh.Beta人通口(bik, 15))) Or (Label人通口配筋断面積検討1.Text <> mh.Beta人通口(bik, 17)) Then
                 If MessageBox.Show(ml.ΣΜ(), ml.kfm(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
-                    Call tas()
+                    Call 人通口データ保存処理()
                 End If
             End If
 

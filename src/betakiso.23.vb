@@ -22,9 +22,9 @@ Partial Public Class betakiso
             Pk2 = 給紙SUBList.Items(I).ToString    '用紙名
             ' Mid starts one character past where Kamisa() begins. If Kamisa() is absent, InStr
             ' returns 0 and the whole text is kept.
-            Pk2 = Mid(Pk2, InStr(Pk2, Kamisa()) + 1)
+            Pk2 = Mid(Pk2, InStr(Pk2, ml.Kamisa()) + 1)
             ' The tray name ends just before the first Kaminama() that follows.
-            Pk2 = Microsoft.VisualBasic.Left(Pk2, InStr(Pk2, Kaminama()) - 1)    '用紙名称
+            Pk2 = Microsoft.VisualBasic.Left(Pk2, InStr(Pk2, ml.Kaminama()) - 1)    '用紙名称
             Pk2 = Trim(Pk2)
             給紙選択Combo.Items.Add(Pk2)
         Next
@@ -47,8 +47,8 @@ Partial Public Class betakiso
         Button並替上移動.Visible = True  'データ並替
         Button並替下移動.Visible = True
         Label伝言.Visible = True
-        Button並替登録.Text = 並替登録()
-        Label伝言.Text = 並び替える場合を選択してください()
+        Button並替登録.Text = ml.並替登録()
+        Label伝言.Text = ml.Τр()
         Panel並替.Height = 210
         List並替.Items.Clear()
         If bje = 1 Then
@@ -61,23 +61,23 @@ Partial Public Class betakiso
             ' Rows count as filled only when column 0 is not empty. With zero rows there is
             ' nothing to show, and with one row there is nothing to reorder.
             If Kz = 0 Then
-                MessageBox.Show(データが登録されていません(), 確認(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.データが登録されていません(), ml.ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                 Exit Sub
             ElseIf Kz = 1 Then
-                MessageBox.Show(下がりの段数０段です(), 確認(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.下がりの段数０段です(), ml.ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                 Exit Sub
             End If
             ' An empty row still gets a placeholder entry, so the list position always equals the
             ' array row.
             If Beta接地圧(0, 0) <> "" Then
-                List並替.Items.Add(一段目下がり() & Beta接地圧(0, 0))
+                List並替.Items.Add(ml.一段目下がり() & Beta接地圧(0, 0))
             Else
-                List並替.Items.Add(一段目下がり寸法())
+                List並替.Items.Add(ml.一段目下がり寸法())
             End If
             If Beta接地圧(1, 0) <> "" Then
-                List並替.Items.Add(二段目下がり() & Beta接地圧(1, 0))
+                List並替.Items.Add(ml.二段目下がり() & Beta接地圧(1, 0))
             Else
-                List並替.Items.Add(二段目下がり寸法())
+                List並替.Items.Add(ml.二段目下がり寸法())
             End If
 
         ElseIf bje = 2 Then  'スラブ配筋表並替
@@ -88,26 +88,26 @@ Partial Public Class betakiso
                 End If
             Next I
             If Kz = 0 Then
-                MessageBox.Show(データが登録されていません(), 確認(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.データが登録されていません(), ml.ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                 Exit Sub
             ElseIf Kz = 1 Then
-                MessageBox.Show(下がりの段数０段です(), 確認(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.下がりの段数０段です(), ml.ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                 Exit Sub
             End If
             If Betaスラブ(0, 0) <> "" Then
-                List並替.Items.Add(上１段目() & Betaスラブ(0, 0))
+                List並替.Items.Add(ml.上１段目() & Betaスラブ(0, 0))
             Else
-                List並替.Items.Add(上１段目寸法())
+                List並替.Items.Add(ml.上１段目寸法())
             End If
             If Betaスラブ(1, 0) <> "" Then
-                List並替.Items.Add(上２段目() & Betaスラブ(1, 0))
+                List並替.Items.Add(ml.上２段目() & Betaスラブ(1, 0))
             Else
-                List並替.Items.Add(上２段目寸法())
+                List並替.Items.Add(ml.上２段目寸法())
             End If
             If Betaスラブ(2, 0) <> "" Then
-                List並替.Items.Add(上３段目() & Betaスラブ(2, 0))
+                List並替.Items.Add(ml.上３段目() & Betaスラブ(2, 0))
             Else
-                List並替.Items.Add(上３段目寸法())
+                List並替.Items.Add(ml.上３段目寸法())
             End If
         ElseIf bje = 3 Then  '基礎梁配筋表並替
             For I = 0 To 9
@@ -116,26 +116,26 @@ Partial Public Class betakiso
                 End If
             Next I
             If Kz = 0 Then
-                MessageBox.Show(データが登録されていません(), 確認(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.データが登録されていません(), ml.ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                 Exit Sub
             ElseIf Kz = 1 Then
-                MessageBox.Show(下がりの段数０段です(), 確認(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.下がりの段数０段です(), ml.ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                 Exit Sub
             End If
             If Beta基礎梁(0, 0) <> "" Then
-                List並替.Items.Add(上１段目() & Beta基礎梁(0, 0))
+                List並替.Items.Add(ml.上１段目() & Beta基礎梁(0, 0))
             Else
-                List並替.Items.Add(上１段目寸法())
+                List並替.Items.Add(ml.上１段目寸法())
             End If
             If Beta基礎梁(1, 0) <> "" Then
-                List並替.Items.Add(上２段目() & Beta基礎梁(1, 0))
+                List並替.Items.Add(ml.上２段目() & Beta基礎梁(1, 0))
             Else
-                List並替.Items.Add(上２段目寸法())
+                List並替.Items.Add(ml.上２段目寸法())
             End If
             If Beta基礎梁(2, 0) <> "" Then
-                List並替.Items.Add(上３段目() & Beta基礎梁(2, 0))
+                List並替.Items.Add(ml.上３段目() & Beta基礎梁(2, 0))
             Else
-                List並替.Items.Add(上３段目寸法())
+                List並替.Items.Add(ml.上３段目寸法())
             End If
         ElseIf bje = 5 Then  '人通口部位表並替
             For I = 0 To 9
@@ -144,26 +144,26 @@ Partial Public Class betakiso
                 End If
             Next I
             If Kz = 0 Then
-                MessageBox.Show(データが登録されていません(), 確認(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.データが登録されていません(), ml.ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                 Exit Sub
             ElseIf Kz = 1 Then
-                MessageBox.Show(下がりの段数０段です(), 確認(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.下がりの段数０段です(), ml.ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                 Exit Sub
             End If
             If Beta人通口(0, 0) <> "" Then
-                List並替.Items.Add(上１段目() & Beta人通口(0, 0))
+                List並替.Items.Add(ml.上１段目() & Beta人通口(0, 0))
             Else
-                List並替.Items.Add(上１段目寸法())
+                List並替.Items.Add(ml.上１段目寸法())
             End If
             If Beta人通口(1, 0) <> "" Then
-                List並替.Items.Add(上２段目() & Beta人通口(1, 0))
+                List並替.Items.Add(ml.上２段目() & Beta人通口(1, 0))
             Else
-                List並替.Items.Add(上２段目寸法())
+                List並替.Items.Add(ml.上２段目寸法())
             End If
             If Beta人通口(2, 0) <> "" Then
-                List並替.Items.Add(上３段目() & Beta人通口(2, 0))
+                List並替.Items.Add(ml.上３段目() & Beta人通口(2, 0))
             Else
-                List並替.Items.Add(上３段目寸法())
+                List並替.Items.Add(ml.上３段目寸法())
             End If
         End If
         ' Menu and tabs are disabled only after every check has passed. The early exits above
@@ -188,8 +188,8 @@ Partial Public Class betakiso
         Button並替上移動.Visible = False
         Button並替下移動.Visible = False
         Label伝言2.Visible = False
-        Button並替登録.Text = 複写登録()
-        Label伝言.Text = 複写する行を選択してください()
+        Button並替登録.Text = ml.複写登録()
+        Label伝言.Text = ml.複写する行を選択してください()
         Button並替登録.Enabled = True
         Panel並替.Height = 210
         List並替.Items.Clear()
@@ -197,13 +197,13 @@ Partial Public Class betakiso
             If Beta接地圧(bjf, 0) <> "" Then
                 ' The row number shown is one-based, so bjf = 2 is shown as "3" followed by the
                 ' 下がり() text.
-                Kzs = (bjf + 1) & 下がり() & Beta接地圧(bjf, 0)
+                Kzs = (bjf + 1) & ml.下がり() & Beta接地圧(bjf, 0)
             Else
-                Kzs = (bjf + 1) & 下がり寸法()
+                Kzs = (bjf + 1) & ml.下がり寸法()
             End If
             ' The mode, buttons and list are already changed before this prompt, so answering No
             ' leaves the panel hidden with those settings.
-            If MessageBox.Show(複写確認() & Kzs & 複写します(), 確認タイトル(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.Yes Then
+            If MessageBox.Show(ml.複写確認() & Kzs & ml.複写します(), ml.確認タイトル(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.Yes Then
                 Exit Sub
             End If
 
@@ -214,26 +214,26 @@ Partial Public Class betakiso
                 End If
             Next I
             If Kz = 0 Then
-                MessageBox.Show(データが登録されていません(), 確認(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.データが登録されていません(), ml.ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                 Exit Sub
             End If
             If Beta接地圧(0, 0) <> "" Then
-                List並替.Items.Add(一段目下がり() & Beta接地圧(0, 0))
+                List並替.Items.Add(ml.一段目下がり() & Beta接地圧(0, 0))
             Else
-                List並替.Items.Add(一段目下がり寸法())
+                List並替.Items.Add(ml.一段目下がり寸法())
             End If
             If Beta接地圧(1, 0) <> "" Then
-                List並替.Items.Add(二段目下がり() & Beta接地圧(1, 0))
+                List並替.Items.Add(ml.二段目下がり() & Beta接地圧(1, 0))
             Else
-                List並替.Items.Add(二段目下がり寸法())
+                List並替.Items.Add(ml.二段目下がり寸法())
             End If
         ElseIf bje = 2 Then  'スラブ配筋表複写
             If Betaスラブ(bjg, 0) <> "" Then
-                Kzs = (bjg + 1) & 下がり() & Betaスラブ(bjg, 0)
+                Kzs = (bjg + 1) & ml.下がり() & Betaスラブ(bjg, 0)
             Else
-                Kzs = (bjg + 1) & 下がり寸法()
+                Kzs = (bjg + 1) & ml.下がり寸法()
             End If
-            If MessageBox.Show(複写確認() & Kzs & 複写します(), 確認タイトル(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.Yes Then
+            If MessageBox.Show(ml.複写確認() & Kzs & ml.複写します(), ml.確認タイトル(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.Yes Then
                 Exit Sub
             End If
 
@@ -243,31 +243,31 @@ Partial Public Class betakiso
                 End If
             Next I
             If Kz = 0 Then
-                MessageBox.Show(データが登録されていません(), 確認(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.データが登録されていません(), ml.ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                 Exit Sub
             End If
             If Betaスラブ(0, 0) <> "" Then
-                List並替.Items.Add(上１段目() & Betaスラブ(0, 0))
+                List並替.Items.Add(ml.上１段目() & Betaスラブ(0, 0))
             Else
-                List並替.Items.Add(上１段目寸法())
+                List並替.Items.Add(ml.上１段目寸法())
             End If
             If Betaスラブ(1, 0) <> "" Then
-                List並替.Items.Add(上２段目() & Betaスラブ(1, 0))
+                List並替.Items.Add(ml.上２段目() & Betaスラブ(1, 0))
             Else
-                List並替.Items.Add(上２段目寸法())
+                List並替.Items.Add(ml.上２段目寸法())
             End If
             If Betaスラブ(2, 0) <> "" Then
-                List並替.Items.Add(上３段目() & Betaスラブ(2, 0))
+                List並替.Items.Add(ml.上３段目() & Betaスラブ(2, 0))
             Else
-                List並替.Items.Add(上３段目寸法())
+                List並替.Items.Add(ml.上３段目寸法())
             End If
         ElseIf bje = 3 Then  '基礎梁配筋表複写
             If Beta基礎梁(bjl, 0) <> "" Then
-                Kzs = (bjl + 1) & 下がり() & Beta基礎梁(bjl, 0)
+                Kzs = (bjl + 1) & ml.下がり() & Beta基礎梁(bjl, 0)
             Else
-                Kzs = (bjl + 1) & 下がり寸法()
+                Kzs = (bjl + 1) & ml.下がり寸法()
             End If
-            If MessageBox.Show(複写確認() & Kzs & 複写します(), 確認タイトル(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.Yes Then
+            If MessageBox.Show(ml.複写確認() & Kzs & ml.複写します(), ml.確認タイトル(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.Yes Then
                 Exit Sub
             End If
 
@@ -277,32 +277,32 @@ Partial Public Class betakiso
                 End If
             Next I
             If Kz = 0 Then
-                MessageBox.Show(データが登録されていません(), 確認(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.データが登録されていません(), ml.ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                 Exit Sub
             End If
             If Beta基礎梁(0, 0) <> "" Then
-                List並替.Items.Add(上１段目() & Beta基礎梁(0, 0))
+                List並替.Items.Add(ml.上１段目() & Beta基礎梁(0, 0))
             Else
-                List並替.Items.Add(上１段目寸法())
+                List並替.Items.Add(ml.上１段目寸法())
             End If
             If Beta基礎梁(1, 0) <> "" Then
-                List並替.Items.Add(上２段目() & Beta基礎梁(1, 0))
+                List並替.Items.Add(ml.上２段目() & Beta基礎梁(1, 0))
             Else
-                List並替.Items.Add(上２段目寸法())
+                List並替.Items.Add(ml.上２段目寸法())
             End If
             If Beta基礎梁(2, 0) <> "" Then
-                List並替.Items.Add(上３段目() & Beta基礎梁(2, 0))
+                List並替.Items.Add(ml.上３段目() & Beta基礎梁(2, 0))
             Else
-                List並替.Items.Add(上３段目寸法())
+                List並替.Items.Add(ml.上３段目寸法())
             End If
         ElseIf bje = 5 Then  '人通口部位表複写
 
             If Beta人通口(bik, 0) <> "" Then
-                Kzs = (bik + 1) & 下がり() & Beta人通口(bik, 0)
+                Kzs = (bik + 1) & ml.下がり() & Beta人通口(bik, 0)
             Else
-                Kzs = (bik + 1) & 下がり寸法()
+                Kzs = (bik + 1) & ml.下がり寸法()
             End If
-            If MessageBox.Show(複写確認() & Kzs & 複写します(), 確認タイトル(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.Yes Then
+            If MessageBox.Show(ml.複写確認() & Kzs & ml.複写します(), ml.確認タイトル(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.Yes Then
                 Exit Sub
             End If
 
@@ -312,23 +312,23 @@ Partial Public Class betakiso
                 End If
             Next I
             If Kz = 0 Then
-                MessageBox.Show(データが登録されていません(), 確認(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.データが登録されていません(), ml.ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                 Exit Sub
             End If
             If Beta人通口(0, 0) <> "" Then
-                List並替.Items.Add(上１段目() & Beta人通口(0, 0))
+                List並替.Items.Add(ml.上１段目() & Beta人通口(0, 0))
             Else
-                List並替.Items.Add(上１段目寸法())
+                List並替.Items.Add(ml.上１段目寸法())
             End If
             If Beta人通口(1, 0) <> "" Then
-                List並替.Items.Add(上２段目() & Beta人通口(1, 0))
+                List並替.Items.Add(ml.上２段目() & Beta人通口(1, 0))
             Else
-                List並替.Items.Add(上２段目寸法())
+                List並替.Items.Add(ml.上２段目寸法())
             End If
             If Beta人通口(2, 0) <> "" Then
-                List並替.Items.Add(上３段目() & Beta人通口(2, 0))
+                List並替.Items.Add(ml.上３段目() & Beta人通口(2, 0))
             Else
-                List並替.Items.Add(上３段目寸法())
+                List並替.Items.Add(ml.上３段目寸法())
             End If
         End If
 
@@ -339,7 +339,7 @@ Partial Public Class betakiso
     End Sub
 
     Private Sub 上書き保存ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 上書き保存ToolStripMenuItem.Click
-        MessageBox.Show(Beta階高計算表に前回入力分がある場合は入力済みとなります(), 注意(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+        MessageBox.Show(ml.Beta階高計算表に前回入力分がある場合は入力済みとなります(), ml.注意(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
     End Sub
 
     Private Sub 戻るToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 戻るToolStripMenuItem.Click
@@ -347,42 +347,42 @@ Partial Public Class betakiso
     End Sub
 
     Private Sub ヘルプToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ヘルプToolStripMenuItem.Click
-        MessageBox.Show(Beta階高計算表は操作手順のように操作してください(), 確認(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+        MessageBox.Show(ml.Beta階高計算表は操作手順のように操作してください(), ml.ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
     End Sub
 
     Private Sub Button水平スラブ高複写_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button水平スラブ高複写.Click
-        MessageBox.Show(水平スラブの項目が無いためXレベル戻し数を入力してください(), 確認(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+        MessageBox.Show(ml.水平スラブの項目が無いためXレベル戻し数を入力してください(), ml.ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
 
         ' Two or more storeys fill h2 and h3 from the first and second floor heights. Otherwise
         ' only h2 is filled, from the single-storey height.
         If Radio水平階数2.Checked Then  '２階建以上選択
             ' Val returns 0 for empty or non-numeric text. The value is divided by 1000, so 2900
-            ' becomes 2.9 before mdiformat() is applied.
-            Text水平建物h2.Text = Format(Val(maincad.Text階高１階.Text) / 1000, mdiformat())
-            Text水平建物h3.Text = Format(Val(maincad.Text階高２階.Text) / 1000, mdiformat())
+            ' becomes 2.9 before ml.lmt() is applied.
+            Text水平建物h2.Text = Format(Val(maincad.Text階高１階.Text) / 1000, ml.lmt())
+            Text水平建物h3.Text = Format(Val(maincad.Text階高２階.Text) / 1000, ml.lmt())
         Else
-            Text水平建物h2.Text = Format(Val(maincad.Text階高平家.Text) / 1000, mdiformat())
+            Text水平建物h2.Text = Format(Val(maincad.Text階高平家.Text) / 1000, ml.lmt())
         End If
         ' The preset is used only when it is above zero, and only when the field is empty, so a
         ' value the user typed is kept.
         If Val(KankyoSettei(132)) > 0 Then
             If Text水平建物h0.Text = "" Then
-                Text水平建物h0.Text = Format(Val(KankyoSettei(132)), mdiformat())
+                Text水平建物h0.Text = Format(Val(KankyoSettei(132)), ml.lmt())
             End If
         Else
-            MessageBox.Show(手摺壁天端高さH1と水平建物h0と水平建物h1は環境設定されます(), 確認(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.手摺壁天端高さH1と水平建物h0と水平建物h1は環境設定されます(), ml.ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
         End If
         ' A zero or non-numeric preset shows a notice instead of filling h1.
         If Val(KankyoSettei(133)) > 0 Then
             If Text水平建物h1.Text = "" Then
-                Text水平建物h1.Text = Format(Val(KankyoSettei(133)), mdiformat())
+                Text水平建物h1.Text = Format(Val(KankyoSettei(133)), ml.lmt())
             End If
         Else
-            MessageBox.Show(上端筋下側二列目の段差は環境設定されます(), 確認(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.上端筋下側二列目の段差は環境設定されます(), ml.ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
         End If
-        ' tah runs only while bih is False.
+        ' 風圧地震クリア runs only while bih is False.
         If bih = False Then
-            Call tah()
+            Call 風圧地震クリア()
         End If
 
     End Sub

@@ -196,9 +196,9 @@ On Error GoTo Label1
                             tDefaultFonttS.Items(ma.ml.obc).Enabled = False
                         End If
 
-                        ' Case 3 calls ma.kijl before the weight page; the later cases call
-                        ' ma.keisan instead.
-                        Call Me.ma.kijl()
+                        ' Case 3 runs the stop check szv before the weight page; the later cases run
+                        ' the stop check tag instead.
+                        Call szv()
                         If Checkベタ基礎建物重量.Checked = True Then
                             My.Forms.maincad.プリンタベタ基礎地耐力出力(e.Graphics)
                             If Checkベタ基礎層せん断力.Checked = False And _
@@ -243,12 +243,12 @@ On Error GoTo Label1
                             tDefaultFonttS.Items(ma.ml.obc).Enabled = False
                         End If
 
-                        ' ma.keisan runs before the tick box is tested, so it also runs when this
+                        ' tag runs before the tick box is tested, so it also runs when this
                         ' page is skipped. It runs again after Call_Cad.
-                        Call Me.ma.keisan()
+                        Call tag()
                         If Checkベタ基礎層せん断力.Checked = True Then
-                            Call Call_Cad(1013)
-                            Call Me.ma.keisan()
+                            Call Call_Cad(1013, e.Graphics)
+                            Call tag()
                             If _
                                          Checkベタ基礎水平荷重算定.Checked = False And _
                             Checkベタ基礎接地圧算定.Checked = False And _
@@ -296,10 +296,10 @@ On Error GoTo Label1
                             tDefaultFonttS.Items(ma.ml.obc).Enabled = False
                         End If
 
-                        Call Me.ma.keisan()
+                        Call tag()
                         If Checkベタ基礎水平荷重算定.Checked = True Then
-                            Me.Call_Cad(1015)
-                            Call Me.ma.keisan()
+                            Me.Call_Cad(1015, e.Graphics)
+                            Call tag()
                             ' Ground pressure, slab, beam and access opening are the only sections
                             ' left after this page, so only their boxes decide whether the report
                             ' ends.
@@ -343,10 +343,10 @@ On Error GoTo Label1
                             tDefaultFonttS.Items(ma.ml.obc).Enabled = False
                         End If
 
-                        Call Me.ma.keisan()
+                        Call tag()
                         If Checkベタ基礎接地圧算定.Checked = True Then
-                            Call Call_Cad(1016)
-                            Call Me.ma.keisan()
+                            Call Call_Cad(1016, e.Graphics)
+                            Call tag()
                             If Checkベタ基礎基礎スラブ算定.Checked = False And _
                             Checkベタ基礎基礎梁算定.Checked = False And _
                             Checkベタ基礎人通口算定.Checked = False Then
@@ -385,11 +385,11 @@ On Error GoTo Label1
                             tDefaultFonttS.Items(ma.ml.obc).Enabled = False
                         End If
 
-                        Call Me.ma.keisan()
+                        Call tag()
                         If Checkベタ基礎基礎スラブ算定.Checked = True Then
-                            Call Call_Cad(1017)
-                            Call Me.ma.keisan()
-                            ' While bix is above 1 after Call_Cad and keisan, bip stays unchanged
+                            Call Call_Cad(1017, e.Graphics)
+                            Call tag()
+                            ' While bix is above 1 after Call_Cad and tag, bip stays unchanged
                             ' and the next call runs this case again. The end test runs only once
                             ' bix is 1.
                             If bix > 1 Then
@@ -430,10 +430,10 @@ On Error GoTo Label1
                             tDefaultFonttS.Items(ma.ml.obc).Enabled = False
                         End If
 
-                        Call Me.ma.keisan()
+                        Call tag()
                         If Checkベタ基礎基礎梁算定.Checked = True Then
-                            Call Call_Cad(1018)
-                            Call Me.ma.keisan()
+                            Call Call_Cad(1018, e.Graphics)
+                            Call tag()
                             ' Same continuation rule as the slab case: bix above 1 keeps bip at 8.
                             If bix > 1 Then
                                 e.HasMorePages = True 'リスト印刷時
@@ -470,7 +470,7 @@ On Error GoTo Label1
                     ' ToolStrip. The report ends as soon as bix is 1.
                     Case 9
                         If Checkベタ基礎人通口算定.Checked = True Then
-                            My.Forms.maincad.プリンタベタ基礎人通口出力(e.Graphics)
+                            改ページ2(e.Graphics)
                             If bix = 1 Then
                                 bip = 100 '印刷番号を設定
                                 bix = 1
@@ -621,7 +621,7 @@ On Error GoTo Label1
                             tDefaultFonttS.Items(ma.ml.obc).Enabled = False
                         End If
 
-                        Call Me.ma.keisan()
+                        Call tag()
                         If Checkベタ基礎建物重量.Checked = True Then
                             ' The simplified weight routine is used here, in place of
                             ' プリンタベタ基礎地耐力出力 from the full sequence.
@@ -669,12 +669,12 @@ On Error GoTo Label1
                             tDefaultFonttS.Items(ma.ml.obc).Enabled = False
                         End If
 
-                        Call Me.ma.keisan()
+                        Call tag()
                         If Checkベタ基礎層せん断力.Checked = True Then
                             ' Shear uses プリンタ計算量入力 here instead of Call_Cad(1013). No Graphics
                             ' object is passed to it.
                             My.Forms.maincad.プリンタ計算量入力()
-                            Call Me.ma.keisan()
+                            Call tag()
                             If _
                                          Checkベタ基礎水平荷重算定.Checked = False And _
                             Checkベタ基礎接地圧算定.Checked = False And _
@@ -720,10 +720,10 @@ On Error GoTo Label1
                             tDefaultFonttS.Items(ma.ml.obc).Enabled = False
                         End If
 
-                        Call Me.ma.keisan()
+                        Call tag()
                         If Checkベタ基礎水平荷重算定.Checked = True Then
-                            Me.Call_Cad(1015)
-                            Call Me.ma.keisan()
+                            Me.Call_Cad(1015, e.Graphics)
+                            Call tag()
                             If Checkベタ基礎接地圧算定.Checked = False And _
                             Checkベタ基礎基礎スラブ算定.Checked = False And _
                             Checkベタ基礎基礎梁算定.Checked = False And _
@@ -765,10 +765,10 @@ On Error GoTo Label1
                             tDefaultFonttS.Items(ma.ml.obc).Enabled = False
                         End If
 
-                        Call Me.ma.keisan()
+                        Call tag()
                         If Checkベタ基礎接地圧算定.Checked = True Then
-                            Call Call_Cad(1016)
-                            Call Me.ma.keisan()
+                            Call Call_Cad(1016, e.Graphics)
+                            Call tag()
                             If Checkベタ基礎基礎スラブ算定.Checked = False And _
                             Checkベタ基礎基礎梁算定.Checked = False And _
                             Checkベタ基礎人通口算定.Checked = False Then
@@ -809,10 +809,10 @@ On Error GoTo Label1
                             tDefaultFonttS.Items(ma.ml.obc).Enabled = False
                         End If
 
-                        Call Me.ma.keisan()
+                        Call tag()
                         If Checkベタ基礎基礎スラブ算定.Checked = True Then
-                            Call Call_Cad(1017)
-                            Call Me.ma.keisan()
+                            Call Call_Cad(1017, e.Graphics)
+                            Call tag()
                             ' The continuation check returns before the end test. This has the
                             ' same effect as the ElseIf form used in the full sequence.
                             If bix > 1 Then
@@ -856,10 +856,10 @@ On Error GoTo Label1
                             tDefaultFonttS.Items(ma.ml.obc).Enabled = False
                         End If
 
-                        Call Me.ma.keisan()
+                        Call tag()
                         If Checkベタ基礎基礎梁算定.Checked = True Then
-                            Call Call_Cad(1018)
-                            Call Me.ma.keisan()
+                            Call Call_Cad(1018, e.Graphics)
+                            Call tag()
                             If bix > 1 Then
                                 e.HasMorePages = True 'リスト印刷時
                                 Exit Sub
@@ -894,7 +894,7 @@ On Error GoTo Label1
                         End If
                     Case 9
                         If Checkベタ基礎人通口算定.Checked = True Then
-                            My.Forms.maincad.プリンタベタ基礎人通口出力(e.Graphics)
+                            改ページ2(e.Graphics)
                             ' With bix above 1, HasMorePages is True and bip stays at 9. The call
                             ' then leaves through the Exit Sub after the Select.
                             If bix = 1 Then
@@ -1085,7 +1085,7 @@ On Error GoTo Label1
                             tDefaultFonttS.Items(ma.ml.obc).Enabled = False
                         End If
 
-                        Call Me.ma.keisan()
+                        Call tag()
                         If Checkベタ基礎建物重量.Checked = True Then
                             My.Forms.maincad.プリンタベタ基礎地耐力出力(e.Graphics)
                             ' With the box on, the weight page in Case 3 always continues to bip 4
@@ -1110,7 +1110,7 @@ On Error GoTo Label1
                             tDefaultFonttS.Items(ma.ml.obc).Enabled = False
                         End If
 
-                        Call Me.ma.keisan()
+                        Call tag()
                         If Checkベタ基礎建物重量.Checked = True Then
                             My.Forms.maincad.プリンタベタ基礎地耐力出力(e.Graphics)
                             If Checkベタ基礎層せん断力.Checked = False And _
@@ -1156,10 +1156,10 @@ On Error GoTo Label1
                             tDefaultFonttS.Items(ma.ml.obc).Enabled = False
                         End If
 
-                        Call Me.ma.keisan()
+                        Call tag()
                         If Checkベタ基礎層せん断力.Checked = True Then
-                            Call Call_Cad(1013)
-                            Call Me.ma.keisan()
+                            Call Call_Cad(1013, e.Graphics)
+                            Call tag()
                             If _
                                          Checkベタ基礎水平荷重算定.Checked = False And _
                             Checkベタ基礎接地圧算定.Checked = False And _
@@ -1206,12 +1206,12 @@ On Error GoTo Label1
                             tDefaultFonttS.Items(ma.ml.obc).Enabled = False
                         End If
 
-                        ' Cases 6 and 8 call ma.kijl before the tick box test, where the
-                        ' neighbouring cases call ma.keisan.
-                        Call Me.ma.kijl()
+                        ' Cases 6 and 8 run szv before the tick box test, where the
+                        ' neighbouring cases run tag.
+                        Call szv()
                         If Checkベタ基礎水平荷重算定.Checked = True Then
-                            Me.Call_Cad(1015)
-                            Call Me.ma.keisan()
+                            Me.Call_Cad(1015, e.Graphics)
+                            Call tag()
                             If Checkベタ基礎接地圧算定.Checked = False And _
                             Checkベタ基礎基礎スラブ算定.Checked = False And _
                             Checkベタ基礎基礎梁算定.Checked = False And _
@@ -1251,10 +1251,10 @@ On Error GoTo Label1
                             tDefaultFonttS.Items(ma.ml.obc).Enabled = False
                         End If
 
-                        Call Me.ma.keisan()
+                        Call tag()
                         If Checkベタ基礎接地圧算定.Checked = True Then
-                            Call Call_Cad(1016)
-                            Call Me.ma.keisan()
+                            Call Call_Cad(1016, e.Graphics)
+                            Call tag()
                             If Checkベタ基礎基礎スラブ算定.Checked = False And _
                             Checkベタ基礎基礎梁算定.Checked = False And _
                             Checkベタ基礎人通口算定.Checked = False Then
@@ -1293,10 +1293,10 @@ On Error GoTo Label1
                             tDefaultFonttS.Items(ma.ml.obc).Enabled = False
                         End If
 
-                        Call Me.ma.kijl()
+                        Call szv()
                         If Checkベタ基礎基礎スラブ算定.Checked = True Then
-                            Call Call_Cad(1017)
-                            Call Me.ma.keisan()
+                            Call Call_Cad(1017, e.Graphics)
+                            Call tag()
                             ' While bix is above 1, bip stays at 8 and the next call redraws the
                             ' slab case.
                             If bix > 1 Then
@@ -1338,10 +1338,10 @@ On Error GoTo Label1
                             tDefaultFonttS.Items(ma.ml.obc).Enabled = False
                         End If
 
-                        Call Me.ma.keisan()
+                        Call tag()
                         If Checkベタ基礎基礎梁算定.Checked = True Then
-                            Call Call_Cad(1018)
-                            Call Me.ma.keisan()
+                            Call Call_Cad(1018, e.Graphics)
+                            Call tag()
                             ' While bix is above 1, bip stays at 9 and the next call redraws the
                             ' beam case.
                             If bix > 1 Then
@@ -1378,7 +1378,7 @@ On Error GoTo Label1
                         End If
                     Case 10
                         If Checkベタ基礎人通口算定.Checked = True Then
-                            My.Forms.maincad.プリンタベタ基礎人通口出力(e.Graphics)
+                            改ページ2(e.Graphics)
                             ' The access-opening page is the last section of this sequence, so the
                             ' report ends as soon as bix is 1.
                             If bix = 1 Then
@@ -1524,7 +1524,7 @@ On Error GoTo Label1
                             tDefaultFonttS.Items(ma.ml.obc).Enabled = False
                         End If
 
-                        Call Me.ma.keisan()
+                        Call tag()
                         If Checkベタ基礎建物重量.Checked = True Then
                             My.Forms.maincad.プリンタ簡易ベタ基礎地耐力出力(e.Graphics)
                             If Checkベタ基礎層せん断力.Checked = False And _
@@ -1570,10 +1570,10 @@ On Error GoTo Label1
                             tDefaultFonttS.Items(ma.ml.obc).Enabled = False
                         End If
 
-                        Call Me.ma.keisan()
+                        Call tag()
                         If Checkベタ基礎層せん断力.Checked = True Then
                             My.Forms.maincad.プリンタ計算量入力()
-                            Call Me.ma.keisan()
+                            Call tag()
                             If _
                                          Checkベタ基礎水平荷重算定.Checked = False And _
                             Checkベタ基礎接地圧算定.Checked = False And _
@@ -1617,10 +1617,10 @@ On Error GoTo Label1
                             tDefaultFonttS.Items(ma.ml.obc).Enabled = False
                         End If
 
-                        Call Me.ma.keisan()
+                        Call tag()
                         If Checkベタ基礎水平荷重算定.Checked = True Then
-                            Me.Call_Cad(1015)
-                            Call Me.ma.keisan()
+                            Me.Call_Cad(1015, e.Graphics)
+                            Call tag()
                             If Checkベタ基礎接地圧算定.Checked = False And _
                             Checkベタ基礎基礎スラブ算定.Checked = False And _
                             Checkベタ基礎基礎梁算定.Checked = False And _
@@ -1662,10 +1662,10 @@ On Error GoTo Label1
                             tDefaultFonttS.Items(ma.ml.obc).Enabled = False
                         End If
 
-                        Call Me.ma.keisan()
+                        Call tag()
                         If Checkベタ基礎接地圧算定.Checked = True Then
-                            Call Call_Cad(1016)
-                            Call Me.ma.keisan()
+                            Call Call_Cad(1016, e.Graphics)
+                            Call tag()
                             If Checkベタ基礎基礎スラブ算定.Checked = False And _
                             Checkベタ基礎基礎梁算定.Checked = False And _
                             Checkベタ基礎人通口算定.Checked = False Then
@@ -1706,10 +1706,10 @@ On Error GoTo Label1
                             tDefaultFonttS.Items(ma.ml.obc).Enabled = False
                         End If
 
-                        Call Me.ma.keisan()
+                        Call tag()
                         If Checkベタ基礎基礎スラブ算定.Checked = True Then
-                            Call Call_Cad(1017)
-                            Call Me.ma.keisan()
+                            Call Call_Cad(1017, e.Graphics)
+                            Call tag()
                             If bix > 1 Then
                                 e.HasMorePages = True 'リスト印刷時
                                 Exit Sub
@@ -1751,10 +1751,10 @@ On Error GoTo Label1
                             tDefaultFonttS.Items(ma.ml.obc).Enabled = False
                         End If
 
-                        Call Me.ma.keisan()
+                        Call tag()
                         If Checkベタ基礎基礎梁算定.Checked = True Then
-                            Call Call_Cad(1018)
-                            Call Me.ma.keisan()
+                            Call Call_Cad(1018, e.Graphics)
+                            Call tag()
                             If bix > 1 Then
                                 e.HasMorePages = True 'リスト印刷時
                                 Exit Sub
@@ -1791,7 +1791,7 @@ On Error GoTo Label1
                         End If
                     Case 9
                         If Checkベタ基礎人通口算定.Checked = True Then
-                            My.Forms.maincad.プリンタベタ基礎人通口出力(e.Graphics)
+                            改ページ2(e.Graphics)
                             If bix = 1 Then
                                 bip = 100 '印刷番号を設定
                                 bix = 1
@@ -1838,6 +1838,25 @@ Label1:
         ' keep the values they had when the error happened.
         MessageBox.Show(ma.ml.ΜΑ, ma.ml.prh, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
+    End Sub
+
+    ''' <summary>
+    ''' Draws the section that code names on the page being printed: 1013 shear (the same routine
+    ''' the short sequence calls), 1015 horizontal load (the load sheet), 1017 slab, 1018 beam.
+    ''' 1016 (ground pressure) has no page routine in these files and draws nothing. The slab page
+    ''' sets bix above 1 while rows remain.
+    ''' </summary>
+    Private Sub Call_Cad(ByVal code As Integer, ByVal g As Graphics)
+        Select Case code
+            Case 1013
+                My.Forms.maincad.プリンタ計算量入力()
+            Case 1015
+                ベタ基礎荷重表印刷(g)
+            Case 1017
+                DrawBetaKisoPage(g)
+            Case 1018
+                Radio水平建物形式1_CheckedChanged(g)
+        End Select
     End Sub
 
 #End Region

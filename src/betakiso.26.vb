@@ -1,11 +1,20 @@
 Partial Public Class betakiso
     Inherits Form
 
+    Private r1ymd As Integer
+    Private kijyun_kiso_teima(9, 17) As Object
+    Private bChu As Boolean
+    Private n1819 As Single
+    Private n1820 As Single
+
     ''' <summary>
     ''' 室内側基礎梁印刷用
     ''' </summary>
     ''' <param name="g1">グラフィック</param>
     Private Sub printbuiltin(ByVal g1 As System.Drawing.Graphics)
+        Dim slashText As String
+        Dim pageNo As Integer
+        Dim 基礎梁印刷状態 As Integer
         ' Draws the foundation beam table onto g1 as one page: the header, a watermark, an
         ' optional page number, then blocks of two beams until the data runs out. Rows come from
         ' kijyun_kiso_teima, starting at r1ymd.
@@ -43,7 +52,7 @@ Partial Public Class betakiso
         Dim hs1 As Boolean = False
         Dim t1 As Boolean = False
 
-        f2 = New Font(tiri.KANA_LP(), 9, FontStyle.Regular)
+        f2 = New Font(ml.Ό(), 9, FontStyle.Regular)
         scnstr = New StringFormat
         xx1 = 0 : yy1 = 0
         f1 = 0 : x1 = 0 : y1 = 0
@@ -78,8 +87,8 @@ Partial Public Class betakiso
 
 
         '会社名
-        f2 = New Font(tiri.KANA_LP(), 8, FontStyle.Regular)
-        s2 = tiri.KAISHA_NAME() + VERSION + tiri.TUKURI()
+        f2 = New Font(ml.Ό(), 8, FontStyle.Regular)
+        s2 = ml.nsp() + mh.VERSION + ml.mfo()
         xx1 = n3
         ' The header sits above the top margin. With n4 = 10 the company line is at 0 mm and the
         ' project line at 3 mm.
@@ -93,8 +102,8 @@ Partial Public Class betakiso
         g1.DrawString(s2, f2, Brushes.Black, xx1, yy1)
 
         'スラッシュ
-        f2 = New Font(tiri.KANA_LP(), 72, FontStyle.Bold)
-        slashText = tiri.GGGchu_Bslas()
+        f2 = New Font(ml.Ό(), 72, FontStyle.Bold)
+        slashText = ml.nsq()
         ' This is measured once because all five copies use the same text and font. The 5000 mm
         ' layout width keeps the large text on one line.
         sizef = g1.MeasureString(slashText, f2, 5000, scnstr)
@@ -124,7 +133,7 @@ Partial Public Class betakiso
         ベタ基礎印刷頁 = pageNo
         If ベタ基礎印刷頁有 = True Then
             f2 = New Font(InsatuFont, 10.5, FontStyle.Regular)
-            s2 = tiri.GGGchu_Be() & pageNo & tiri.GGGchu_byou()
+            s2 = ml.nsy() & pageNo & ml.nsz()
             sizef = g1.MeasureString(s2, f2, 1000, scnstr)
             xx1 = n3 + 90 - sizef.Width / 2
             ' Subtracting the full height puts the bottom edge of the page number at n4 + 275.
@@ -134,8 +143,8 @@ Partial Public Class betakiso
         End If
 
         '基礎梁配置図
-        f2 = New Font(tiri.KANA_LP(), 12, FontStyle.Bold)
-        s3 = tiri.ktblexplt()
+        f2 = New Font(ml.Ό(), 12, FontStyle.Bold)
+        s3 = ml.ktblexplt()
         sizef = g1.MeasureString(s3, f2, 1000, scnstr)
         ' n3 + 90 is the middle of the 180 mm table width.
         xx1 = n3 + 90 - sizef.Width / 2
@@ -143,7 +152,7 @@ Partial Public Class betakiso
         g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
         '表枠
-        f2 = New Font(tiri.kana_size(), 9, FontStyle.Regular)
+        f2 = New Font(ml.ntc(), 9, FontStyle.Regular)
         ' The table starts 8 mm below the title line.
         y2 = n4 + 8
 
@@ -152,7 +161,7 @@ Partial Public Class betakiso
         ' starts wherever the caller left it and ends pointing at the last block's left row.
         While True
             '持ちフラグセット
-            If kijyun_kiso_teima(r1ymd, 2) = tiri.STATUS_SIZAI() Then
+            If kijyun_kiso_teima(r1ymd, 2) = ml.STATUS_SIZAI() Then
                 t1 = True
             Else
                 t1 = False
@@ -174,7 +183,7 @@ Partial Public Class betakiso
             p1.Width = 0.3
             g1.DrawLine(p1, n3, y2, n3 + 180, y2)
             y2 = y2 + 2.5
-            s3 = tiri.kt_syutsu()
+            s3 = ml.kt_syutsu()
             sizef = g1.MeasureString(s3, f2, 1000, scnstr)
             ' Column centres are 12 for the 24 mm label column, then 37, 63 and 89 on the left
             ' half and 115, 141 and 167 on the right, each the middle of a 26 mm cell. Text is
@@ -209,25 +218,25 @@ Partial Public Class betakiso
             p1.Width = 0.1
             g1.DrawLine(p1, n3, y2, n3 + 180, y2)
             y2 = y2 + 2.5
-            s3 = tiri.kt_jyoutan()
+            s3 = ml.kt_jyoutan()
             sizef = g1.MeasureString(s3, f2, 1000, scnstr)
             xx1 = n3 + 12 - sizef.Width / 2
             yy1 = y2 - sizef.Height / 2
             g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
-            s3 = tiri.kt_tatesen()
+            s3 = ml.kt_tatesen()
             sizef = g1.MeasureString(s3, f2, 1000, scnstr)
             xx1 = n3 + 37 - sizef.Width / 2
             yy1 = y2 - sizef.Height / 2
             g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
-            s3 = tiri.kt_nibanme()
+            s3 = ml.kt_nibanme()
             sizef = g1.MeasureString(s3, f2, 1000, scnstr)
             xx1 = n3 + 63 - sizef.Width / 2
             yy1 = y2 - sizef.Height / 2
             g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
-            s3 = tiri.kt_sannbanme()
+            s3 = ml.kt_sannbanme()
             sizef = g1.MeasureString(s3, f2, 1000, scnstr)
             xx1 = n3 + 89 - sizef.Width / 2
             yy1 = y2 - sizef.Height / 2
@@ -235,19 +244,19 @@ Partial Public Class betakiso
 
             If hs1 = True Then
 
-                s3 = tiri.kt_tatesen()
+                s3 = ml.kt_tatesen()
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 115 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
                 g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
-                s3 = tiri.kt_nibanme()
+                s3 = ml.kt_nibanme()
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 141 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
                 g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
-                s3 = tiri.kt_sannbanme()
+                s3 = ml.kt_sannbanme()
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 167 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
@@ -259,19 +268,19 @@ Partial Public Class betakiso
             y2 = y2 + 3.5
 
             '１段目 表頭（本数、径)
-            s3 = tiri.ktta_hon()
+            s3 = ml.ktta_hon()
             sizef = g1.MeasureString(s3, f2, 1000, scnstr)
             xx1 = n3 + 37 - sizef.Width / 2
             yy1 = y2 - sizef.Height / 2
             g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
-            s3 = tiri.ktta_parokei()
+            s3 = ml.ktta_parokei()
             sizef = g1.MeasureString(s3, f2, 1000, scnstr)
             xx1 = n3 + 63 - sizef.Width / 2
             yy1 = y2 - sizef.Height / 2
             g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
-            s3 = tiri.ktta_saguriP()
+            s3 = ml.ktta_saguriP()
             sizef = g1.MeasureString(s3, f2, 1000, scnstr)
             xx1 = n3 + 89 - sizef.Width / 2
             yy1 = y2 - sizef.Height / 2
@@ -279,19 +288,19 @@ Partial Public Class betakiso
 
             If hs1 = True Then
 
-                s3 = tiri.ktta_hon()
+                s3 = ml.ktta_hon()
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 115 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
                 g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
-                s3 = tiri.ktta_parokei()
+                s3 = ml.ktta_parokei()
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 141 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
                 g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
-                s3 = tiri.ktta_saguriP()
+                s3 = ml.ktta_saguriP()
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 167 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
@@ -311,14 +320,14 @@ Partial Public Class betakiso
             yy1 = y2 - sizef.Height / 2
             g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
-            s3 = tiri.Mt_nagasa2()
+            s3 = ml.Mt_nagasa2()
             sizef = g1.MeasureString(s3, f2, 1000, scnstr)
             xx1 = n3 + 63 - sizef.Width / 2
             yy1 = y2 - sizef.Height / 2
             g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
             ' Column 5 is printed in the header row and again in each direction row below.
-            s3 = Format(Val(kijyun_kiso_teima(r1ymd, 5)), tiri.SUJI_FMT())
+            s3 = Format(Val(kijyun_kiso_teima(r1ymd, 5)), ml.SUJI_FMT())
             sizef = g1.MeasureString(s3, f2, 1000, scnstr)
             xx1 = n3 + 89 - sizef.Width / 2
             yy1 = y2 - sizef.Height / 2
@@ -332,13 +341,13 @@ Partial Public Class betakiso
                 yy1 = y2 - sizef.Height / 2
                 g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
-                s3 = tiri.Mt_nagasa2()
+                s3 = ml.Mt_nagasa2()
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 141 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
                 g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
-                s3 = Format(Val(kijyun_kiso_teima(r1ymd + 1, 5)), tiri.SUJI_FMT())
+                s3 = Format(Val(kijyun_kiso_teima(r1ymd + 1, 5)), ml.SUJI_FMT())
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 167 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
@@ -358,16 +367,16 @@ Partial Public Class betakiso
             g1.DrawLine(p1, n3 + 154, y3, n3 + 154, y2)
             y2 = y2 + 2.5
 
-            s3 = tiri.mk_muki()
+            s3 = ml.mk_muki()
             sizef = g1.MeasureString(s3, f2, 1000, scnstr)
             xx1 = n3 + 12 - sizef.Width / 2
             yy1 = y2 - sizef.Height / 2
             g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
-            s3 = tiri.Mt_nagasa()
+            s3 = ml.Mt_nagasa()
             ' The wider layout is for the joined text. As with 1000 elsewhere, the width only
             ' keeps text from wrapping.
-            s3 = s3 + Format(Val(kijyun_kiso_teima(r1ymd, 1)), tiri.SUJI_FMT()) + tiri.mmjyo()
+            s3 = s3 + Format(Val(kijyun_kiso_teima(r1ymd, 1)), ml.SUJI_FMT()) + ml.mmjyo()
             sizef = g1.MeasureString(s3, f2, 3000, scnstr)
             xx1 = n3 + 63 - sizef.Width / 2
             yy1 = y2 - sizef.Height / 2
@@ -375,8 +384,8 @@ Partial Public Class betakiso
 
             If hs1 = True Then
 
-                s3 = tiri.Mt_nagasa()
-                s3 = s3 + Format(Val(kijyun_kiso_teima(r1ymd + 1, 1)), tiri.SUJI_FMT()) + tiri.mmjyo()
+                s3 = ml.Mt_nagasa()
+                s3 = s3 + Format(Val(kijyun_kiso_teima(r1ymd + 1, 1)), ml.SUJI_FMT()) + ml.mmjyo()
                 sizef = g1.MeasureString(s3, f2, 3000, scnstr)
                 xx1 = n3 + 141 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
@@ -391,19 +400,19 @@ Partial Public Class betakiso
             p1.Width = 0.1
             g1.DrawLine(p1, n3, y2, n3 + 180, y2)
             y2 = y2 + 2.5
-            s3 = tiri.ktblMona()
+            s3 = ml.ktblMona()
             sizef = g1.MeasureString(s3, f2, 1000, scnstr)
             xx1 = n3 + 37 - sizef.Width / 2
             yy1 = y2 - sizef.Height / 2
             g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
-            s3 = tiri.kt_sannbanme()
+            s3 = ml.kt_sannbanme()
             sizef = g1.MeasureString(s3, f2, 1000, scnstr)
             xx1 = n3 + 63 - sizef.Width / 2
             yy1 = y2 - sizef.Height / 2
             g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
-            s3 = tiri.konge()
+            s3 = ml.konge()
             sizef = g1.MeasureString(s3, f2, 1000, scnstr)
             xx1 = n3 + 89 - sizef.Width / 2
             yy1 = y2 - sizef.Height / 2
@@ -411,19 +420,19 @@ Partial Public Class betakiso
 
             If hs1 = True Then
 
-                s3 = tiri.ktblMona()
+                s3 = ml.ktblMona()
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 115 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
                 g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
-                s3 = tiri.kt_sannbanme()
+                s3 = ml.kt_sannbanme()
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 141 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
                 g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
-                s3 = tiri.konge()
+                s3 = ml.konge()
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 167 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
@@ -433,19 +442,19 @@ Partial Public Class betakiso
 
             y2 = y2 + 3.5
 
-            s3 = tiri.nbtbasu()
+            s3 = ml.nbtbasu()
             sizef = g1.MeasureString(s3, f2, 1000, scnstr)
             xx1 = n3 + 37 - sizef.Width / 2
             yy1 = y2 - sizef.Height / 2
             g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
-            s3 = tiri.ktta_saguriP()
+            s3 = ml.ktta_saguriP()
             sizef = g1.MeasureString(s3, f2, 1000, scnstr)
             xx1 = n3 + 63 - sizef.Width / 2
             yy1 = y2 - sizef.Height / 2
             g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
-            s3 = tiri.bnBak()
+            s3 = ml.bnBak()
             sizef = g1.MeasureString(s3, f2, 1000, scnstr)
             xx1 = n3 + 89 - sizef.Width / 2
             yy1 = y2 - sizef.Height / 2
@@ -453,19 +462,19 @@ Partial Public Class betakiso
 
             If hs1 = True Then
 
-                s3 = tiri.nbtbasu()
+                s3 = ml.nbtbasu()
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 115 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
                 g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
-                s3 = tiri.ktta_saguriP()
+                s3 = ml.ktta_saguriP()
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 141 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
                 g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
-                s3 = tiri.bnBak()
+                s3 = ml.bnBak()
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 167 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
@@ -485,9 +494,9 @@ Partial Public Class betakiso
 
             '向きⅠ
             If Kaidate = 0 Then
-                s3 = tiri.ktta_muki1()
+                s3 = ml.ktta_muki1()
             Else
-                s3 = tiri.ktta_muki2()
+                s3 = ml.ktta_muki2()
             End If
             sizef = g1.MeasureString(s3, f2, 1000, scnstr)
             xx1 = n3 + 12 - sizef.Width / 2
@@ -495,21 +504,21 @@ Partial Public Class betakiso
             g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
             '幅　上端筋
-            s3 = Format(Val(kijyun_kiso_teima(r1ymd, 3)), tiri.SUJI_FMT())
+            s3 = Format(Val(kijyun_kiso_teima(r1ymd, 3)), ml.SUJI_FMT())
             sizef = g1.MeasureString(s3, f2, 1000, scnstr)
             xx1 = n3 + 37 - sizef.Width / 2
             yy1 = y2 - sizef.Height / 2
             g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
             '長さ　上端筋
-            s3 = Format(Val(kijyun_kiso_teima(r1ymd, 5)), tiri.SUJI_FMT())
+            s3 = Format(Val(kijyun_kiso_teima(r1ymd, 5)), ml.SUJI_FMT())
             sizef = g1.MeasureString(s3, f2, 1000, scnstr)
             xx1 = n3 + 63 - sizef.Width / 2
             yy1 = y2 - sizef.Height / 2
             g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
             '間隔　補強筋
-            s3 = Format(Val(kijyun_kiso_teima(r1ymd, 12)), tiri.SUJI_FMT())
+            s3 = Format(Val(kijyun_kiso_teima(r1ymd, 12)), ml.SUJI_FMT())
             sizef = g1.MeasureString(s3, f2, 1000, scnstr)
             ' The spacing is left-aligned at 80 mm, while the check result is right-aligned to end
             ' at 100 mm, 2 mm inside the 102 mm divider.
@@ -519,9 +528,9 @@ Partial Public Class betakiso
 
             'あき判定
             If Val(kijyun_kiso_teima(r1ymd, 12)) <= Val(kijyun_kiso_teima(r1ymd, 1)) Then
-                s3 = tiri.akinasi()
+                s3 = ml.akinasi()
             Else
-                s3 = tiri.aki1()
+                s3 = ml.aki1()
             End If
             sizef = g1.MeasureString(s3, f2, 1000, scnstr)
             xx1 = n3 + 100 - sizef.Width
@@ -532,21 +541,21 @@ Partial Public Class betakiso
             '下端筋
             If hs1 = True Then
                 '幅　上端筋
-                s3 = Format(Val(kijyun_kiso_teima(r1ymd + 1, 3)), tiri.SUJI_FMT())
+                s3 = Format(Val(kijyun_kiso_teima(r1ymd + 1, 3)), ml.SUJI_FMT())
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 115 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
                 g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
                 '長さ　上端筋
-                s3 = Format(Val(kijyun_kiso_teima(r1ymd + 1, 5)), tiri.SUJI_FMT())
+                s3 = Format(Val(kijyun_kiso_teima(r1ymd + 1, 5)), ml.SUJI_FMT())
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 141 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
                 g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
                 '間隔　補強筋
-                s3 = Format(Val(kijyun_kiso_teima(r1ymd + 1, 12)), tiri.SUJI_FMT())
+                s3 = Format(Val(kijyun_kiso_teima(r1ymd + 1, 12)), ml.SUJI_FMT())
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 158
                 yy1 = y2 - sizef.Height / 2
@@ -554,9 +563,9 @@ Partial Public Class betakiso
 
                 'あき判定
                 If Val(kijyun_kiso_teima(r1ymd + 1, 12)) <= Val(kijyun_kiso_teima(r1ymd + 1, 1)) Then
-                    s3 = tiri.akinasi()
+                    s3 = ml.akinasi()
                 Else
-                    s3 = tiri.aki1()
+                    s3 = ml.aki1()
                 End If
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 178 - sizef.Width
@@ -571,26 +580,26 @@ Partial Public Class betakiso
             y2 = y2 + 2.5
             '向きⅠ
             If Kaidate = 1 Then
-                s3 = tiri.ktta_muki1()
+                s3 = ml.ktta_muki1()
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 12 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
                 g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
                 '幅　上端筋
-                s3 = Format(Val(kijyun_kiso_teima(r1ymd, 4)), tiri.SUJI_FMT())
+                s3 = Format(Val(kijyun_kiso_teima(r1ymd, 4)), ml.SUJI_FMT())
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 37 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
                 g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
-                s3 = Format(Val(kijyun_kiso_teima(r1ymd, 5)), tiri.SUJI_FMT())
+                s3 = Format(Val(kijyun_kiso_teima(r1ymd, 5)), ml.SUJI_FMT())
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 63 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
                 g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
-                s3 = Format(Val(kijyun_kiso_teima(r1ymd, 16)), tiri.SUJI_FMT())
+                s3 = Format(Val(kijyun_kiso_teima(r1ymd, 16)), ml.SUJI_FMT())
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 80
                 yy1 = y2 - sizef.Height / 2
@@ -598,9 +607,9 @@ Partial Public Class betakiso
 
                 'あき判定
                 If Val(kijyun_kiso_teima(r1ymd, 16)) <= Val(kijyun_kiso_teima(r1ymd, 1)) Then
-                    s3 = tiri.akinasi()
+                    s3 = ml.akinasi()
                 Else
-                    s3 = tiri.aki1()
+                    s3 = ml.aki1()
                 End If
 
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
@@ -611,19 +620,19 @@ Partial Public Class betakiso
                 '下端筋
                 If hs1 = True Then
                     '幅　上端筋
-                    s3 = Format(Val(kijyun_kiso_teima(r1ymd + 1, 4)), tiri.SUJI_FMT())
+                    s3 = Format(Val(kijyun_kiso_teima(r1ymd + 1, 4)), ml.SUJI_FMT())
                     sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                     xx1 = n3 + 115 - sizef.Width / 2
                     yy1 = y2 - sizef.Height / 2
                     g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
-                    s3 = Format(Val(kijyun_kiso_teima(r1ymd + 1, 5)), tiri.SUJI_FMT())
+                    s3 = Format(Val(kijyun_kiso_teima(r1ymd + 1, 5)), ml.SUJI_FMT())
                     sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                     xx1 = n3 + 141 - sizef.Width / 2
                     yy1 = y2 - sizef.Height / 2
                     g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
-                    s3 = Format(Val(kijyun_kiso_teima(r1ymd + 1, 16)), tiri.SUJI_FMT())
+                    s3 = Format(Val(kijyun_kiso_teima(r1ymd + 1, 16)), ml.SUJI_FMT())
                     sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                     xx1 = n3 + 158
                     yy1 = y2 - sizef.Height / 2
@@ -631,9 +640,9 @@ Partial Public Class betakiso
 
                     'あき判定
                     If Val(kijyun_kiso_teima(r1ymd + 1, 16)) <= Val(kijyun_kiso_teima(r1ymd + 1, 1)) Then
-                        s3 = tiri.akinasi()
+                        s3 = ml.akinasi()
                     Else
-                        s3 = tiri.aki1()
+                        s3 = ml.aki1()
                     End If
 
                     sizef = g1.MeasureString(s3, f2, 1000, scnstr)
@@ -654,8 +663,8 @@ Partial Public Class betakiso
             g1.DrawLine(p1, n3 + 154, y3, n3 + 154, y2)
             y2 = y2 + 2.5
             'フック
-            If kijyun_kiso_teima(r1ymd, 2) = tiri.STATUS_SIZAI() Or kijyun_kiso_teima(r1ymd + 1, 2) = tiri.STATUS_SIZAI() Then
-                s3 = tiri.hunokh()
+            If kijyun_kiso_teima(r1ymd, 2) = ml.STATUS_SIZAI() Or kijyun_kiso_teima(r1ymd + 1, 2) = ml.STATUS_SIZAI() Then
+                s3 = ml.hunokh()
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 12 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
@@ -663,10 +672,10 @@ Partial Public Class betakiso
             End If
 
             If t1 = True Then
-                s3 = tiri.Mt_nagasa()
+                s3 = ml.Mt_nagasa()
                 ' The hook length is twice column 1. For example, 25 prints as 50 between the
                 ' Mt_nagasa prefix and the mmjyo suffix.
-                s3 = s3 + Format(Val(kijyun_kiso_teima(r1ymd, 1)) * 2, tiri.SUJI_FMT()) + tiri.mmjyo()
+                s3 = s3 + Format(Val(kijyun_kiso_teima(r1ymd, 1)) * 2, ml.SUJI_FMT()) + ml.mmjyo()
                 sizef = g1.MeasureString(s3, f2, 3000, scnstr)
                 xx1 = n3 + 63 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
@@ -675,9 +684,9 @@ Partial Public Class betakiso
 
             ' hs1 is tested first, so the right hook data is drawn only when a right-hand row
             ' exists.
-            If hs1 = True AndAlso kijyun_kiso_teima(r1ymd + 1, 2) = tiri.STATUS_SIZAI() Then
-                s3 = tiri.Mt_nagasa()
-                s3 = s3 + Format(Val(kijyun_kiso_teima(r1ymd + 1, 1)) * 2, tiri.SUJI_FMT()) + tiri.mmjyo()
+            If hs1 = True AndAlso kijyun_kiso_teima(r1ymd + 1, 2) = ml.STATUS_SIZAI() Then
+                s3 = ml.Mt_nagasa()
+                s3 = s3 + Format(Val(kijyun_kiso_teima(r1ymd + 1, 1)) * 2, ml.SUJI_FMT()) + ml.mmjyo()
                 sizef = g1.MeasureString(s3, f2, 3000, scnstr)
                 xx1 = n3 + 141 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
@@ -695,35 +704,35 @@ Partial Public Class betakiso
             y2 = y2 + 2.5
             If t1 = True Then
                 ' The lower hook header is shown on the left half only when t1 is set.
-                s3 = tiri.ckmse()
+                s3 = ml.ckmse()
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 37 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
                 g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
-                s3 = tiri.ckmini()
+                s3 = ml.ckmini()
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 63 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
                 g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
-                s3 = tiri.konge()
+                s3 = ml.konge()
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 89 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
                 g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
             End If
 
-            If hs1 = True AndAlso kijyun_kiso_teima(r1ymd + 1, 2) = tiri.STATUS_SIZAI() Then
-                s3 = tiri.ckmse()
+            If hs1 = True AndAlso kijyun_kiso_teima(r1ymd + 1, 2) = ml.STATUS_SIZAI() Then
+                s3 = ml.ckmse()
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 115 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
                 g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
-                s3 = tiri.ckmini()
+                s3 = ml.ckmini()
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 141 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
                 g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
-                s3 = tiri.konge()
+                s3 = ml.konge()
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 167 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
@@ -732,35 +741,35 @@ Partial Public Class betakiso
 
             y2 = y2 + 3.5
             If t1 = True Then
-                s3 = tiri.bnBak()
+                s3 = ml.bnBak()
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 37 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
                 g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
-                s3 = tiri.bnBak()
+                s3 = ml.bnBak()
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 63 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
                 g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
-                s3 = tiri.bnBak()
+                s3 = ml.bnBak()
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 89 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
                 g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
             End If
 
-            If hs1 = True AndAlso kijyun_kiso_teima(r1ymd + 1, 2) = tiri.STATUS_SIZAI() Then
-                s3 = tiri.bnBak()
+            If hs1 = True AndAlso kijyun_kiso_teima(r1ymd + 1, 2) = ml.STATUS_SIZAI() Then
+                s3 = ml.bnBak()
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 115 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
                 g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
-                s3 = tiri.bnBak()
+                s3 = ml.bnBak()
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 141 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
                 g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
-                s3 = tiri.bnBak()
+                s3 = ml.bnBak()
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 167 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
@@ -774,11 +783,11 @@ Partial Public Class betakiso
 
             y2 = y2 + 2.5
             '向きⅠ
-            If kijyun_kiso_teima(r1ymd, 2) = tiri.STATUS_SIZAI() Or kijyun_kiso_teima(r1ymd + 1, 2) = tiri.STATUS_SIZAI() Then
+            If kijyun_kiso_teima(r1ymd, 2) = ml.STATUS_SIZAI() Or kijyun_kiso_teima(r1ymd + 1, 2) = ml.STATUS_SIZAI() Then
                 If Kaidate = 0 Then
-                    s3 = tiri.ktta_muki1()
+                    s3 = ml.ktta_muki1()
                 Else
-                    s3 = tiri.ktta_muki2()
+                    s3 = ml.ktta_muki2()
                 End If
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 12 - sizef.Width / 2
@@ -787,19 +796,19 @@ Partial Public Class betakiso
             End If
 
             If t1 = True Then
-                s3 = Format(Val(kijyun_kiso_teima(r1ymd, 12)), tiri.SUJI_FMT())
+                s3 = Format(Val(kijyun_kiso_teima(r1ymd, 12)), ml.SUJI_FMT())
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 37 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
                 g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
-                s3 = Format(Val(kijyun_kiso_teima(r1ymd, 11)), tiri.SUJI_FMT())
+                s3 = Format(Val(kijyun_kiso_teima(r1ymd, 11)), ml.SUJI_FMT())
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 63 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
                 g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
-                s3 = Format(Val(kijyun_kiso_teima(r1ymd, 13)), tiri.SUJI_FMT())
+                s3 = Format(Val(kijyun_kiso_teima(r1ymd, 13)), ml.SUJI_FMT())
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 80
                 yy1 = y2 - sizef.Height / 2
@@ -807,9 +816,9 @@ Partial Public Class betakiso
 
                 'あき判定
                 If Val(kijyun_kiso_teima(r1ymd, 13)) <= Val(kijyun_kiso_teima(r1ymd, 1)) * 2 Then
-                    s3 = tiri.akinasi()
+                    s3 = ml.akinasi()
                 Else
-                    s3 = tiri.aki1()
+                    s3 = ml.aki1()
                 End If
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 100 - sizef.Width
@@ -817,20 +826,20 @@ Partial Public Class betakiso
                 g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
             End If
 
-            If hs1 = True AndAlso kijyun_kiso_teima(r1ymd + 1, 2) = tiri.STATUS_SIZAI() Then
-                s3 = Format(Val(kijyun_kiso_teima(r1ymd + 1, 12)), tiri.SUJI_FMT())
+            If hs1 = True AndAlso kijyun_kiso_teima(r1ymd + 1, 2) = ml.STATUS_SIZAI() Then
+                s3 = Format(Val(kijyun_kiso_teima(r1ymd + 1, 12)), ml.SUJI_FMT())
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 115 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
                 g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
-                s3 = Format(Val(kijyun_kiso_teima(r1ymd + 1, 11)), tiri.SUJI_FMT())
+                s3 = Format(Val(kijyun_kiso_teima(r1ymd + 1, 11)), ml.SUJI_FMT())
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 141 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
                 g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
-                s3 = Format(Val(kijyun_kiso_teima(r1ymd + 1, 13)), tiri.SUJI_FMT())
+                s3 = Format(Val(kijyun_kiso_teima(r1ymd + 1, 13)), ml.SUJI_FMT())
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 158
                 yy1 = y2 - sizef.Height / 2
@@ -838,9 +847,9 @@ Partial Public Class betakiso
 
                 'あき判定
                 If Val(kijyun_kiso_teima(r1ymd + 1, 13)) <= Val(kijyun_kiso_teima(r1ymd + 1, 1)) * 2 Then
-                    s3 = tiri.akinasi()
+                    s3 = ml.akinasi()
                 Else
-                    s3 = tiri.aki1()
+                    s3 = ml.aki1()
                 End If
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 178 - sizef.Width
@@ -854,8 +863,8 @@ Partial Public Class betakiso
 
             y2 = y2 + 2.5
             '向きⅠ
-            If (kijyun_kiso_teima(r1ymd, 2) = tiri.STATUS_SIZAI() Or kijyun_kiso_teima(r1ymd + 1, 2) = tiri.STATUS_SIZAI()) AndAlso Kaidate = 1 Then
-                s3 = tiri.ktta_muki1()
+            If (kijyun_kiso_teima(r1ymd, 2) = ml.STATUS_SIZAI() Or kijyun_kiso_teima(r1ymd + 1, 2) = ml.STATUS_SIZAI()) AndAlso Kaidate = 1 Then
+                s3 = ml.ktta_muki1()
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 12 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
@@ -865,19 +874,19 @@ Partial Public Class betakiso
             ' Only Kaidate = 1 uses a second hook row, filled from columns 16 and 17 and checked
             ' against twice column 1.
             If t1 = True AndAlso Kaidate = 1 Then
-                s3 = Format(Val(kijyun_kiso_teima(r1ymd, 16)), tiri.SUJI_FMT())
+                s3 = Format(Val(kijyun_kiso_teima(r1ymd, 16)), ml.SUJI_FMT())
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 37 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
                 g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
-                s3 = Format(Val(kijyun_kiso_teima(r1ymd, 11)), tiri.SUJI_FMT())
+                s3 = Format(Val(kijyun_kiso_teima(r1ymd, 11)), ml.SUJI_FMT())
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 63 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
                 g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
-                s3 = Format(Val(kijyun_kiso_teima(r1ymd, 17)), tiri.SUJI_FMT())
+                s3 = Format(Val(kijyun_kiso_teima(r1ymd, 17)), ml.SUJI_FMT())
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 80
                 yy1 = y2 - sizef.Height / 2
@@ -885,9 +894,9 @@ Partial Public Class betakiso
 
                 'あき判定
                 If Val(kijyun_kiso_teima(r1ymd, 17)) <= Val(kijyun_kiso_teima(r1ymd, 1)) * 2 Then
-                    s3 = tiri.akinasi()
+                    s3 = ml.akinasi()
                 Else
-                    s3 = tiri.aki1()
+                    s3 = ml.aki1()
                 End If
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 100 - sizef.Width
@@ -895,20 +904,20 @@ Partial Public Class betakiso
                 g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
             End If
 
-            If hs1 = True AndAlso kijyun_kiso_teima(r1ymd + 1, 2) = tiri.STATUS_SIZAI() AndAlso Kaidate = 1 Then
-                s3 = Format(Val(kijyun_kiso_teima(r1ymd + 1, 16)), tiri.SUJI_FMT())
+            If hs1 = True AndAlso kijyun_kiso_teima(r1ymd + 1, 2) = ml.STATUS_SIZAI() AndAlso Kaidate = 1 Then
+                s3 = Format(Val(kijyun_kiso_teima(r1ymd + 1, 16)), ml.SUJI_FMT())
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 115 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
                 g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
-                s3 = Format(Val(kijyun_kiso_teima(r1ymd + 1, 11)), tiri.SUJI_FMT())
+                s3 = Format(Val(kijyun_kiso_teima(r1ymd + 1, 11)), ml.SUJI_FMT())
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 141 - sizef.Width / 2
                 yy1 = y2 - sizef.Height / 2
                 g1.DrawString(s3, f2, Brushes.Black, xx1, yy1)
 
-                s3 = Format(Val(kijyun_kiso_teima(r1ymd + 1, 17)), tiri.SUJI_FMT())
+                s3 = Format(Val(kijyun_kiso_teima(r1ymd + 1, 17)), ml.SUJI_FMT())
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 158
                 yy1 = y2 - sizef.Height / 2
@@ -916,9 +925,9 @@ Partial Public Class betakiso
 
                 'あき判定
                 If Val(kijyun_kiso_teima(r1ymd + 1, 17)) <= Val(kijyun_kiso_teima(r1ymd + 1, 1)) * 2 Then
-                    s3 = tiri.akinasi()
+                    s3 = ml.akinasi()
                 Else
-                    s3 = tiri.aki1()
+                    s3 = ml.aki1()
                 End If
                 sizef = g1.MeasureString(s3, f2, 1000, scnstr)
                 xx1 = n3 + 178 - sizef.Width

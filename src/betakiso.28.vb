@@ -1,6 +1,18 @@
 Partial Public Class betakiso
     Inherits System.Windows.Forms.Form
 
+    ' The beam check sheet reads the stored beams (ma.mh.Beta基礎梁) under the name daihyo.
+    Private ReadOnly Property daihyo As Object(,)
+        Get
+            Return ma.mh.Beta基礎梁
+        End Get
+    End Property
+    Private safedaihyo As Integer
+    Private betaprint As Integer
+    Private ミリ補正有 As Boolean
+    Private ミリ補正x As Single
+    Private ミリ補正y As Single
+
     ''' <summary>
     ''' Draws one page of the check sheet for the entries in daihyo rows safedaihyo and safedaihyo +
     ''' 1, then moves safedaihyo and betaprint on for the next call. Once PageUnit is set below,
@@ -12,6 +24,8 @@ Partial Public Class betakiso
     ''' must stay paired.
     ''' </summary>
     Private Sub Radio水平建物形式1_CheckedChanged(ByVal グラフィック As System.Drawing.Graphics)
+        Dim 透かし文字 As String
+        Dim ベタ基礎頁 As Integer
         Dim フォント As Font
         Dim i As Integer
         Dim lxs As Single

@@ -56,7 +56,7 @@ Partial Public Class betakiso
                Val(Beta接地圧(bjf, 16)) <> Val(Label接地圧長期σ2.Text) Or
                Val(Beta接地圧(bjf, 17)) <> Val(Label接地圧短期σ2.Text) Then
                 If MessageBox.Show("接地圧計算で登録しました。" & vbCrLf & "接地圧計算に内容を反映しますか？", "ベタ基礎登録", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
-                    BetaSetting()
+                    Settejia1()
                 End If
             End If
         ElseIf bje = 2 Then '床組検討 床スラブ断面計算
@@ -69,7 +69,7 @@ Partial Public Class betakiso
                 Val(Betaスラブ(bjg, 54)) <> Val(Textスラブ断面設計3.Text) Or
                 Val(Betaスラブ(bjg, 55)) <> Val(Textスラブ断面設計4.Text) Then
                 If MessageBox.Show("床組検討のスラブ断面計算で登録しました。" & vbCrLf & "スラブ断面計算に内容を反映しますか？", "ベタ基礎登録", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
-                    Betaスラブ反映()
+                    Settejia2L()
                 End If
             End If
         ElseIf bje = 3 Then '基礎梁断面計算
@@ -80,15 +80,15 @@ Partial Public Class betakiso
                 Val(Beta基礎梁(bjl, 46)) <> Val(Text基礎梁主筋設計b.Text) Or
                 Val(Beta基礎梁(bjl, 60)) <> Val(Text基礎梁あばら筋設計.Text) Then
                 If MessageBox.Show("基礎梁断面計算で登録しました。" & vbCrLf & "基礎梁断面計算に内容を反映しますか？", "ベタ基礎登録", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
-                    Beta基礎梁反映()
+                    tal()
                 End If
             End If
         ElseIf bje = 4 Then '荷重計算
             If Val(Beta水平荷重(63)) <> Val(Label水平採用Wh.Text) Then
                 If MessageBox.Show("採用荷重で登録しました。" & vbCrLf & "荷重計算に内容を反映しますか？", "ベタ基礎登録", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
                     ベタ基礎登録Chk = True
-                    ' ベタ基礎登録Chk is set to True only on Yes, just before Betaw runs.
-                    Betaw()
+                    ' ベタ基礎登録Chk is set to True only on Yes, just before tab runs.
+                    tab()
                 End If
             End If
         ElseIf bje = 5 Then '人通口
@@ -100,7 +100,7 @@ Partial Public Class betakiso
                 Or (Val(Label人通口配筋必要断面積1.Text) <> Val(Beta人通口(bik, 15))) _
                 Or (Label人通口配筋断面積検討1.Text <> Beta人通口(bik, 17)) Then
                 If MessageBox.Show("人通口開口部補強で登録しました。" & vbCrLf & "人通口開口部補強に内容を反映しますか？", "ベタ基礎登録", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
-                    Betaj()
+                    人通口データ保存処理()
                 End If
             End If
         End If
@@ -153,7 +153,7 @@ Partial Public Class betakiso
             bjm = 3
         End If
         If big = False Then
-            BetaKansan()
+            tao()
         End If
     End Sub
     ''' <summary>
@@ -168,7 +168,7 @@ Partial Public Class betakiso
         Radio基礎梁状態E.BackColor = Color.FromKnownColor(KnownColor.Control)
         Radio基礎梁状態F.BackColor = Color.FromKnownColor(KnownColor.Control)
         ' State A leaves GroupBox16 disabled with no support radio checked. Re-checking radio 1
-        ' fires the support handler, so bjm becomes 0 before BetaKansan runs below.
+        ' fires the support handler, so bjm becomes 0 before tao runs below.
         If GroupBox16.Enabled = False Then
             Radio基礎梁支持1.Checked = True
             GroupBox16.Enabled = True
@@ -365,10 +365,10 @@ Partial Public Class betakiso
             Label296.Visible = True
             Label295.Visible = True
         End If
-        ' Because the handler runs for both the old and the new radio, BetaKansan can be called
+        ' Because the handler runs for both the old and the new radio, tao can be called
         ' twice per switch.
         If big = False Then
-            BetaKansan()
+            tao()
         End If
     End Sub
     Private Sub Radio水平建物形式1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio水平建物形式2.CheckedChanged, Radio水平建物形式1.CheckedChanged
@@ -386,7 +386,7 @@ Partial Public Class betakiso
     ''' and falls back to (120,40), putting the apex at the midpoint. Shape 2 rises to (120,20) and
     ''' drops vertically to (120,40). Shape 3 runs level at y=20 and then drops vertically.
     ''' </summary>
-    Private Sub Radio水平屋根形式1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Radio水平屋根形式1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio水平屋根形式1.CheckedChanged, Radio水平屋根形式2.CheckedChanged, Radio水平屋根形式3.CheckedChanged
         Radio水平屋根形式1.BackColor = Color.FromKnownColor(KnownColor.Control)
         Radio水平屋根形式2.BackColor = Color.FromKnownColor(KnownColor.Control)
         Radio水平屋根形式3.BackColor = Color.FromKnownColor(KnownColor.Control)

@@ -4,6 +4,10 @@ Imports Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6
 Partial Public Class betakiso
     Inherits System.Windows.Forms.Form
 
+    Private 余白指定 As Boolean
+    Private 左余白 As Single
+    Private 上余白 As Single
+
     ''' <summary>
     ''' Draws the whole load sheet onto 陸 in one pass, from top to bottom. tate1 is the running
     ''' vertical cursor in millimetres. Nearly every row follows the same rhythm: add 2 to reach the
@@ -14,6 +18,8 @@ Partial Public Class betakiso
     ''' as well.
     ''' </summary>
     Private Sub ベタ基礎荷重表印刷(ByVal 陸 As System.Drawing.Graphics)
+        Dim StrData As String
+        Dim 頁数 As Integer
 
         ' tate1 is the cursor. tate2 marks the top of a column-header band, where the vertical
         ' dividers start. tate3 marks the top of a block, where the side frame starts. tate4,
@@ -90,7 +96,7 @@ Partial Public Class betakiso
         End If
 
         Font = New System.Drawing.Font(ml.Ό(), 8, System.Drawing.FontStyle.Regular)
-        StrMessage = ml.nsp & VERSION & ml.mfo()
+        StrMessage = ml.nsp & mh.VERSION & ml.mfo()
 
         x0 = x1
         ' The two header lines sit 10 mm and 7 mm above y1. A y1 below 10 would push the first of

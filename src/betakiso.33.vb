@@ -75,16 +75,16 @@ Partial Public Class betakiso
     End Sub
     Private Sub Text水平スラブL2_TextChanged(ByVal ak As Object, ByVal al As System.EventArgs) Handles Text水平スラブL21.TextChanged, Text水平スラブL22.TextChanged
         If bih = False Then
-            ' These Z results are blanked before tah() runs on the new span.
+            ' These Z results are blanked before 風圧地震クリア() runs on the new span.
             Label水平スラブZ1.Text = ""
             Label水平スラブZ2.Text = ""
-            tah()
+            風圧地震クリア()
         End If
     End Sub
     Private Sub Text建物h0_TextChanged(ByVal ak As Object, ByVal al As System.EventArgs) Handles Text水平建物H.TextChanged, Text水平建物h0.TextChanged, Text水平建物h1.TextChanged, Text水平建物h4.TextChanged, Text水平建物h3.TextChanged
         If bih = False Then
             Label水平建物Σh.Text = ""
-            tah()
+            風圧地震クリア()
         End If
     End Sub
     Private Sub Buttonベタ基礎印刷全選択_Click(ByVal ak As System.Object, ByVal al As System.EventArgs) Handles Buttonベタ基礎印刷全選択.Click
@@ -243,5 +243,22 @@ Partial Public Class betakiso
                 Label水平採用Whe21.Text = Format((Fix(Val(Label水平採用Whe2.Text) * 1.5 * 100 + 0.9) / 100), ml.kfa())
             End If
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Clears the ground-pressure results, which no longer match the changed inputs.
+    ''' </summary>
+    Private Sub taa()
+        Label接地圧基礎重量.Text = ""
+        Label接地圧重量合計1.Text = ""
+        Label接地圧重量合計2.Text = ""
+        Label接地圧長期σ1.Text = ""
+        Label接地圧短期σ1.Text = ""
+        Label長期接地圧検討1.Text = ""
+        Label短期接地圧検討1.Text = ""
+        Label接地圧長期σ2.Text = ""
+        Label接地圧短期σ2.Text = ""
+        Label長期接地圧検討2.Text = ""
+        Label短期接地圧検討2.Text = ""
     End Sub
 End Class

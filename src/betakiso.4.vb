@@ -117,7 +117,7 @@ Partial Public Class betakiso
     ''' Offers to save the case being left, then loads the selected case into the dialog. On
     ''' alternate calls it checks the case against the main form and clears values that disagree.
     ''' </summary>
-    Private Sub Radio接地圧1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Radio接地圧1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio接地圧1.CheckedChanged, Radio接地圧2.CheckedChanged, Radio接地圧3.CheckedChanged, Radio接地圧4.CheckedChanged, Radio接地圧5.CheckedChanged, Radio接地圧6.CheckedChanged
 
         Radio接地圧1.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
         Radio接地圧2.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
@@ -140,8 +140,8 @@ Partial Public Class betakiso
                 ' screen. Val makes "1.50" equal "1.5" and a blank equal "0", so only a numeric
                 ' change prompts a save.
                 If (Val(ma.mh.Beta接地圧(bjf, 12)) <> Val(Label接地圧長期σ1.Text)) Or (Val(ma.mh.Beta接地圧(bjf, 13)) <> Val(Label接地圧短期σ1.Text)) Or (Val(ma.mh.Beta接地圧(bjf, 16)) <> Val(Label接地圧長期σ2.Text)) Or (Val(ma.mh.Beta接地圧(bjf, 17)) <> Val(Label接地圧短期σ2.Text)) Then
-                    If MessageBox.Show(MessageText.ConfirmSaveMessage(), MessageText.ConfirmCaption(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.Yes Then
-                        SaveGroundPressure()
+                    If MessageBox.Show(ml.Τѓ(), ml.kfm(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.Yes Then
+                        Settejia1()
                     End If
                 End If
             End If
@@ -181,7 +181,7 @@ Partial Public Class betakiso
         Else
             Text許容支持力度.Text = ma.mh.Beta接地圧(bjf, 1)
         End If
-        If ma.mh.Beta接地圧(bjf, 2) = MessageText.CheckedValue() Then
+        If ma.mh.Beta接地圧(bjf, 2) = ml.mxc() Then
             ' Setting the opposite value first makes CheckedChanged fire even when the box already
             ' holds the target state, so its handler always runs for the loaded case.
             Check短期接地圧検討.Checked = False
@@ -194,12 +194,12 @@ Partial Public Class betakiso
         If Val(ma.mh.Beta接地圧(bjf, 3)) = 0 Then
             Text接地圧上屋重量1.Text = ""
         Else
-            Text接地圧上屋重量1.Text = Format(Val(ma.mh.Beta接地圧(bjf, 3)), MessageText.WeightFormat())
+            Text接地圧上屋重量1.Text = Format(Val(ma.mh.Beta接地圧(bjf, 3)), ml.kfa())
         End If
         If Val(ma.mh.Beta接地圧(bjf, 4)) = 0 Then
             Text接地圧上屋重量2.Text = ""
         Else
-            Text接地圧上屋重量2.Text = Format(Val(ma.mh.Beta接地圧(bjf, 4)), MessageText.WeightFormat())
+            Text接地圧上屋重量2.Text = Format(Val(ma.mh.Beta接地圧(bjf, 4)), ml.kfa())
         End If
         Label接地圧基礎重量.Text = ma.mh.Beta接地圧(bjf, 5)
         Text接地圧スラブ厚.Text = ma.mh.Beta接地圧(bjf, 6)
@@ -246,7 +246,7 @@ Partial Public Class betakiso
                         ' zero. A blank field reads as 0 through Val and is skipped.
                         If Val(Text接地圧上屋重量1.Text) > 0 And Val(maincad.Text地耐力上屋平家.Text) > 0 Then
                             If Val(Text接地圧上屋重量1.Text) <> Val(maincad.Text地耐力上屋平家.Text) Then
-                                MessageBox.Show(MessageText.UpperWeightMismatchMessage(), MessageText.WarningCaption(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                                MessageBox.Show(ml.Τј(), ml.ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                                 ' This jumps on the first mismatch, so at most one weight warning
                                 ' is shown per call.
                                 GoTo label_14
@@ -255,13 +255,13 @@ Partial Public Class betakiso
                     ElseIf ma.mh.Kaidate = 1 Then
                         If Val(Text接地圧上屋重量1.Text) > 0 And Val(maincad.Text地耐力上屋その他.Text) > 0 Then
                             If Val(Text接地圧上屋重量1.Text) <> Val(maincad.Text地耐力上屋その他.Text) Then
-                                MessageBox.Show(MessageText.UpperWeightMismatchMessage(), MessageText.WarningCaption(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                                MessageBox.Show(ml.Τј(), ml.ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                                 GoTo label_14
                             End If
                         End If
                         If Val(Text接地圧上屋重量2.Text) > 0 And Val(maincad.Text地耐力上屋平家.Text) > 0 Then
                             If Val(Text接地圧上屋重量2.Text) <> Val(maincad.Text地耐力上屋平家.Text) Then
-                                MessageBox.Show(MessageText.UpperWeightMismatchMessage(), MessageText.WarningCaption(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                                MessageBox.Show(ml.Τј(), ml.ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                                 GoTo label_14
                             End If
                         End If
@@ -270,20 +270,20 @@ Partial Public Class betakiso
                     If ma.mh.Kaidate = 0 Then
                         If Val(Text接地圧上屋重量1.Text) > 0 And Val(maincad.Text簡地耐力上屋平家.Text) > 0 Then
                             If Val(Text接地圧上屋重量1.Text) <> Val(maincad.Text簡地耐力上屋平家.Text) Then
-                                MessageBox.Show(MessageText.SimpleUpperWeightMismatchMessage(), MessageText.WarningCaption(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                                MessageBox.Show(ml.Τљ(), ml.ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                                 GoTo label_14
                             End If
                         End If
                     ElseIf ma.mh.Kaidate = 1 Then
                         If Val(Text接地圧上屋重量1.Text) > 0 And Val(maincad.Text簡地耐力上屋その他.Text) > 0 Then
                             If Val(Text接地圧上屋重量1.Text) <> Val(maincad.Text簡地耐力上屋その他.Text) Then
-                                MessageBox.Show(MessageText.SimpleUpperWeightMismatchMessage(), MessageText.WarningCaption(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                                MessageBox.Show(ml.Τљ(), ml.ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                                 GoTo label_14
                             End If
                         End If
                         If Val(Text接地圧上屋重量2.Text) > 0 And Val(maincad.Text簡地耐力上屋平家.Text) > 0 Then
                             If Val(Text接地圧上屋重量2.Text) <> Val(maincad.Text簡地耐力上屋平家.Text) Then
-                                MessageBox.Show(MessageText.SimpleUpperWeightMismatchMessage(), MessageText.WarningCaption(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                                MessageBox.Show(ml.Τљ(), ml.ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                                 GoTo label_14
                             End If
                         End If
@@ -308,9 +308,9 @@ label_15:
                 ' This runs whether or not the weights were just cleared. Both loads must be above
                 ' zero, so a blank or zero on either side never warns. On a mismatch, columns 9 to
                 ' 11 are cleared.
-                If (ma.mh.Beta接地圧(bjf, 2) = MessageText.CheckedValue()) And (Val(ma.mh.Beta水平荷重(63)) > 0) And (Val(ma.mh.Beta接地圧(bjf, 11)) > 0) Then
+                If (ma.mh.Beta接地圧(bjf, 2) = ml.mxc()) And (Val(ma.mh.Beta水平荷重(63)) > 0) And (Val(ma.mh.Beta接地圧(bjf, 11)) > 0) Then
                     If Val(ma.mh.Beta水平荷重(63)) <> Val(ma.mh.Beta接地圧(bjf, 11)) Then
-                        MessageBox.Show(MessageText.HorizontalLoadMismatchMessage(), MessageText.WarningCaption(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                        MessageBox.Show(ml.Τњ(), ml.ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                         Label接地圧Whe.Text = ""
                         Label接地圧Whw.Text = ""
                         Label接地圧Wh.Text = ""

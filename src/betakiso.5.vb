@@ -8,7 +8,7 @@ Partial Public Class betakiso
     ''' highlighted. CheckedChanged fires both for the radio losing the check and for the one
     ''' gaining it.
     ''' </summary>
-    Private Sub Radioスラブ断面1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radioスラブ断面3.CheckedChanged, Radioスラブ断面2.CheckedChanged, Radioスラブ断面1.CheckedChanged
+    Private Sub Radioスラブ断面1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radioスラブ断面3.CheckedChanged, Radioスラブ断面2.CheckedChanged, Radioスラブ断面1.CheckedChanged, Radioスラブ断面4.CheckedChanged, Radioスラブ断面5.CheckedChanged, Radioスラブ断面6.CheckedChanged, Radioスラブ断面7.CheckedChanged, Radioスラブ断面8.CheckedChanged, Radioスラブ断面9.CheckedChanged, Radioスラブ断面10.CheckedChanged
         Radioスラブ断面1.BackColor = Color.FromKnownColor(KnownColor.Control)
         Radioスラブ断面2.BackColor = Color.FromKnownColor(KnownColor.Control)
         Radioスラブ断面3.BackColor = Color.FromKnownColor(KnownColor.Control)
@@ -45,10 +45,10 @@ Partial Public Class betakiso
                             Dim button As MessageBoxButtons = System.Windows.Forms.MessageBoxButtons.YesNo
                             Dim icon As MessageBoxIcon = MessageBoxIcon.Question
                             Dim defButton As MessageBoxDefaultButton = MessageBoxDefaultButton.Button1
-                            ' Button1 (Yes) is the default. tak() runs before bjg changes, so it
+                            ' Button1 (Yes) is the default. Settejia2L() runs before bjg changes, so it
                             ' still sees the entry being left.
                             If MessageBox.Show(ma.ml.Τє(), ma.ml.kfm(), button, icon, defButton) = DialogResult.Yes Then
-                                Call tak()
+                                Call Settejia2L()
                             End If
                         End If
                     End If

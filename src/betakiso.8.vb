@@ -1,8 +1,56 @@
 Partial Public Class betakiso
     Inherits System.Windows.Forms.Form
 
+    ' The beam handler reaches the beam index and the prompt flags of the other input handlers
+    ' under its own names: 基礎梁番号 is bjl, 基礎梁一覧選択 bim, 空白削除判定 bhu, 削除判定 bil and
+    ' 囲み符号重複判定 bin.
+    Private Property 基礎梁番号 As Integer
+        Get
+            Return bjl
+        End Get
+        Set(ByVal value As Integer)
+            bjl = value
+        End Set
+    End Property
+    Private Property 基礎梁一覧選択 As Boolean
+        Get
+            Return bim
+        End Get
+        Set(ByVal value As Boolean)
+            bim = value
+        End Set
+    End Property
+    Private Property 空白削除判定 As Integer
+        Get
+            Return bhu
+        End Get
+        Set(ByVal value As Integer)
+            bhu = value
+        End Set
+    End Property
+    Private Property 削除判定 As Boolean
+        Get
+            Return bil
+        End Get
+        Set(ByVal value As Boolean)
+            bil = value
+        End Set
+    End Property
+    Private Property 囲み符号重複判定 As Integer
+        Get
+            Return bin
+        End Get
+        Set(ByVal value As Integer)
+            bin = value
+        End Set
+    End Property
+
     '基礎梁符号選択
-    Private Sub 基礎梁符号選択(ByVal 基礎梁選択 As Object, ByVal e As System.EventArgs) Handles Radio基礎梁符号3.CheckedChanged, Radio基礎梁符号2.CheckedChanged, Radio基礎梁符号1.CheckedChanged
+    Private Sub 基礎梁符号選択(ByVal 基礎梁選択 As Object, ByVal e As System.EventArgs) Handles Radio基礎梁符号3.CheckedChanged, Radio基礎梁符号2.CheckedChanged, Radio基礎梁符号1.CheckedChanged, Radio基礎梁符号4.CheckedChanged, Radio基礎梁符号5.CheckedChanged, Radio基礎梁符号6.CheckedChanged, Radio基礎梁符号7.CheckedChanged, Radio基礎梁符号8.CheckedChanged, Radio基礎梁符号9.CheckedChanged, Radio基礎梁符号10.CheckedChanged
+        Dim 基礎梁状態番号 As Integer
+        Dim 基礎梁支持番号 As Integer
+        Dim 基礎梁画面作成 As Boolean
+        Dim 基礎梁一覧可能 As Boolean
 
         ' Reset all ten marks so that only the selected one is highlighted below.
         Radio基礎梁符号1.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
@@ -36,7 +84,7 @@ Partial Public Class betakiso
                         ' and do not prompt. Column 83 is compared as plain text.
                         If Not Val(mh.Beta基礎梁(基礎梁番号, 44)) = Val(Text基礎梁主筋設計a.Text) Or Not Val(mh.Beta基礎梁(基礎梁番号, 45)) = Val(Text基礎梁主筋設計c.Text) Or Not Val(mh.Beta基礎梁(基礎梁番号, 46)) = Val(Text基礎梁主筋設計b.Text) Or Not Val(mh.Beta基礎梁(基礎梁番号, 60)) = Val(Text基礎梁あばら筋設計.Text) Or mh.Beta基礎梁(基礎梁番号, 83) <> Labelフック有無.Text Then
                             If MessageBox.Show(ml.Τѕ(), ml.kfm(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
-                                割り増し戻す()
+                                tal()
                             End If
                         End If
                     End If

@@ -21,7 +21,7 @@ Partial Public Class betakiso
                 Radioスラブ配筋1.Checked = True
                 Radioスラブ配筋1.BackColor = Color.FromArgb(192, 255, 255)
                 bjk = 1
-                MessageBox.Show(Υψ(), ғ(), MessageBoxButtons.OK, MessageBoxIcon.Asterisk, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.Υψ(), ml.ғ(), MessageBoxButtons.OK, MessageBoxIcon.Asterisk, MessageBoxDefaultButton.Button1)
             Else
                 Radioスラブ配筋2.BackColor = Color.FromArgb(192, 255, 255)
                 bjk = 2
@@ -46,11 +46,11 @@ Partial Public Class betakiso
         ' Entry 63 must be nonzero. Otherwise nothing is copied and the labels are left as they
         ' were.
         If Val(Beta水平荷重(63)) = 0 Then
-            MessageBox.Show(Τқ(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) : Exit Sub
+            MessageBox.Show(ml.Τқ(), ml.ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) : Exit Sub
         End If
         If Val(Beta接地圧(bjf, 11)) = 0 Then
         ElseIf Val(Beta水平荷重(63)) <> Val(Beta接地圧(bjf, 11)) Then
-            If MessageBox.Show(Υχ(), ª(), MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.OK Then
+            If MessageBox.Show(ml.Υχ(), ml.ª(), MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.OK Then
             End If
         End If
 
@@ -66,19 +66,19 @@ Partial Public Class betakiso
         Else
             Wh1 = Val(Beta水平荷重(43))
         End If
-        Label接地圧Whw.Text = Format(Wh1, kfa)
+        Label接地圧Whw.Text = Format(Wh1, ml.kfa)
         ' When entry 66 matches mxc(), the larger of entries 67 and 68 replaces the wind figure if
         ' it exceeds it.
-        If Beta水平荷重(66) = mxc() Then
+        If Beta水平荷重(66) = ml.mxc() Then
             If Val(Beta水平荷重(67)) < Val(Beta水平荷重(68)) Then
                 Wh2 = Val(Beta水平荷重(68))
             Else
                 Wh2 = Val(Beta水平荷重(67))
             End If
             If Wh1 < Wh2 Then
-                Label接地圧Whw.Text = Format(Wh2, kfa)
+                Label接地圧Whw.Text = Format(Wh2, ml.kfa)
             Else
-                Label接地圧Whw.Text = Format(Wh1, kfa) 'ノーマルに戻す
+                Label接地圧Whw.Text = Format(Wh1, ml.kfa) 'ノーマルに戻す
             End If
 
         End If '耐風に添加荷重による増し
@@ -90,20 +90,20 @@ Partial Public Class betakiso
         Else
             Wh2 = Val(Beta水平荷重(61))
         End If
-        Label接地圧Whe.Text = Format(Wh2, kfa)
-        If Beta水平荷重(69) = mxc() Then '耐震に添加荷重による増し
+        Label接地圧Whe.Text = Format(Wh2, ml.kfa)
+        If Beta水平荷重(69) = ml.mxc() Then '耐震に添加荷重による増し
             If Val(Beta水平荷重(70)) < Val(Beta水平荷重(71)) Then
                 Wh1 = Val(Beta水平荷重(71))
             Else
                 Wh1 = Val(Beta水平荷重(70))
             End If
             If Wh1 < Wh2 Then
-                Label接地圧Whe.Text = Format(Wh2, kfa)
+                Label接地圧Whe.Text = Format(Wh2, ml.kfa)
             Else
-                Label接地圧Whe.Text = Format(Wh1, kfa) 'ノーマルに戻す
+                Label接地圧Whe.Text = Format(Wh1, ml.kfa) 'ノーマルに戻す
             End If
         End If
-        Label接地圧Wh.Text = Format(Val(Beta水平荷重(63)), kfa)
+        Label接地圧Wh.Text = Format(Val(Beta水平荷重(63)), ml.kfa)
     End Sub
 
     Private Sub すべて消去()
@@ -123,10 +123,10 @@ Partial Public Class betakiso
         Wh1 = 0 : Wh2 = 0
         ' Each of wind and seismic needs at least one nonzero value before anything is written.
         If Val(Label水平採用Whw1.Text) = 0 And Val(Label水平採用Whw2.Text) = 0 Then
-            MessageBox.Show(Υυ(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) : Exit Sub
+            MessageBox.Show(ml.Υυ(), ml.ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) : Exit Sub
         End If
         If Val(Label水平採用Whe1.Text) = 0 And Val(Label水平採用Whe2.Text) = 0 Then
-            MessageBox.Show(Υφ(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) : Exit Sub
+            MessageBox.Show(ml.Υφ(), ml.ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) : Exit Sub
         End If
         If Val(Label水平採用Whw1.Text) < Val(Label水平採用Whw2.Text) Then
             Wh1 = Val(Label水平採用Whw2.Text)
@@ -142,9 +142,9 @@ Partial Public Class betakiso
         ' first raises its own value to the larger of the extra labels.
         If Check耐風等級2.Checked = False And Check耐震等級3.Checked = False Then
             If Wh1 > Wh2 Then
-                Label水平採用Wh.Text = Format(Wh1, kfa)
+                Label水平採用Wh.Text = Format(Wh1, ml.kfa)
             Else
-                Label水平採用Wh.Text = Format(Wh2, kfa)
+                Label水平採用Wh.Text = Format(Wh2, ml.kfa)
             End If
         Else
             If Check耐風等級2.Checked Then 'チェックがある場合
@@ -164,9 +164,9 @@ Partial Public Class betakiso
                 End If
             End If
             If Wh1 < Wh2 Then
-                Label水平採用Wh.Text = Format(Wh2, kfa)
+                Label水平採用Wh.Text = Format(Wh2, ml.kfa)
             Else
-                Label水平採用Wh.Text = Format(Wh1, kfa)
+                Label水平採用Wh.Text = Format(Wh1, ml.kfa)
             End If
         End If
     End Sub
@@ -176,32 +176,32 @@ Partial Public Class betakiso
         ' only the first weight is filled. When Kaidate is 1 the second weight comes from the 平家
         ' field, which is not checked for empty, and Val turns empty into 0.
         If KeisanHoho = 11 And 建物重量選択Chk = True Then
-            MessageBox.Show(Υσ(), ғ(), MessageBoxButtons.OK, MessageBoxIcon.Asterisk, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.Υσ(), ml.ғ(), MessageBoxButtons.OK, MessageBoxIcon.Asterisk, MessageBoxDefaultButton.Button1)
             If Kaidate = 0 Then
                 If maincad.Text地耐力上屋平家.Text = "" Then
-                    MessageBox.Show(suu(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) : Exit Sub
+                    MessageBox.Show(ml.suu(), ml.ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) : Exit Sub
                 End If
-                Text接地圧上屋重量1.Text = Format(Val(maincad.Text地耐力上屋平家.Text), kfa)
+                Text接地圧上屋重量1.Text = Format(Val(maincad.Text地耐力上屋平家.Text), ml.kfa)
             ElseIf Kaidate = 1 Then
                 If maincad.Text地耐力上屋その他.Text = "" Then
-                    MessageBox.Show(suu(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) : Exit Sub
+                    MessageBox.Show(ml.suu(), ml.ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) : Exit Sub
                 End If
-                Text接地圧上屋重量1.Text = Format(Val(maincad.Text地耐力上屋その他.Text), kfa)
-                Text接地圧上屋重量2.Text = Format(Val(maincad.Text地耐力上屋平家.Text), kfa)
+                Text接地圧上屋重量1.Text = Format(Val(maincad.Text地耐力上屋その他.Text), ml.kfa)
+                Text接地圧上屋重量2.Text = Format(Val(maincad.Text地耐力上屋平家.Text), ml.kfa)
             End If
         Else
-            MessageBox.Show(Υτ(), ғ(), MessageBoxButtons.OK, MessageBoxIcon.Asterisk, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.Υτ(), ml.ғ(), MessageBoxButtons.OK, MessageBoxIcon.Asterisk, MessageBoxDefaultButton.Button1)
             If Kaidate = 0 Then
                 If maincad.Text簡地耐力上屋平家.Text = "" Then
-                    MessageBox.Show(suv(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) : Exit Sub
+                    MessageBox.Show(ml.suv(), ml.ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) : Exit Sub
                 End If
-                Text接地圧上屋重量1.Text = Format(Val(maincad.Text簡地耐力上屋平家.Text), kfa)
+                Text接地圧上屋重量1.Text = Format(Val(maincad.Text簡地耐力上屋平家.Text), ml.kfa)
             ElseIf Kaidate = 1 Then
                 If maincad.Text簡地耐力上屋その他.Text = "" Then
-                    MessageBox.Show(suv(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) : Exit Sub
+                    MessageBox.Show(ml.suv(), ml.ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) : Exit Sub
                 End If
-                Text接地圧上屋重量1.Text = Format(Val(maincad.Text簡地耐力上屋その他.Text), kfa)
-                Text接地圧上屋重量2.Text = Format(Val(maincad.Text簡地耐力上屋平家.Text), kfa)
+                Text接地圧上屋重量1.Text = Format(Val(maincad.Text簡地耐力上屋その他.Text), ml.kfa)
+                Text接地圧上屋重量2.Text = Format(Val(maincad.Text簡地耐力上屋平家.Text), ml.kfa)
             End If
         End If
 
@@ -211,25 +211,25 @@ Partial Public Class betakiso
         Dim Slb重量 As Single
         Dim Ks As Integer
         If Text接地圧スラブ符号.Text = "" Then
-            MessageBox.Show(Υν(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) : Exit Sub
+            MessageBox.Show(ml.Υν(), ml.ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) : Exit Sub
         End If
         If Text許容支持力度.Text = "" Then
-            MessageBox.Show(Υξ(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) : Exit Sub
+            MessageBox.Show(ml.Υξ(), ml.ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) : Exit Sub
         End If
         If Kaidate = 0 Then
             If Val(Text接地圧上屋重量1.Text) = 0 Then
-                MessageBox.Show(Υο(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) : Exit Sub
+                MessageBox.Show(ml.Υο(), ml.ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) : Exit Sub
             End If
         ElseIf Kaidate = 1 Then
             If Val(Text接地圧上屋重量1.Text) = 0 Then
-                MessageBox.Show(Υπ(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) : Exit Sub
+                MessageBox.Show(ml.Υπ(), ml.ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) : Exit Sub
             ElseIf Val(Text接地圧上屋重量2.Text) = 0 And Text接地圧上屋重量2.Visible = True Then
-                MessageBox.Show(Υρ(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) : Exit Sub
+                MessageBox.Show(ml.Υρ(), ml.ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) : Exit Sub
             End If
         End If
         ' Val gives 0 for empty or non-numeric text, so both are rejected here.
         If Val(Text接地圧スラブ厚.Text) = 0 Then
-            MessageBox.Show(Υς(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) : Exit Sub
+            MessageBox.Show(ml.Υς(), ml.ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) : Exit Sub
         End If
         ' The thickness is cut to a whole number and written back, so the box shows the value the
         ' weight is based on. 15.7 becomes 15.
@@ -239,11 +239,11 @@ Partial Public Class betakiso
         ' error in Ks * 0.24. A thickness of 15 gives 15 * 0.24 = 3.6, then 360.5, Fix 360, so
         ' 3.60.
         Slb重量 = Fix(Ks * 0.24 * 100 + 0.5) / 100
-        Label接地圧基礎重量.Text = Format(Slb重量, kfa)
+        Label接地圧基礎重量.Text = Format(Slb重量, ml.kfa)
         ' The slab weight is read back from its formatted label, so each total adds the displayed
         ' figure rather than the unrounded Single.
-        Label接地圧重量合計1.Text = Format(Val(Text接地圧上屋重量1.Text) + Val(Label接地圧基礎重量.Text), kfa)
-        Label接地圧重量合計2.Text = Format(Val(Text接地圧上屋重量2.Text) + Val(Label接地圧基礎重量.Text), kfa)
+        Label接地圧重量合計1.Text = Format(Val(Text接地圧上屋重量1.Text) + Val(Label接地圧基礎重量.Text), ml.kfa)
+        Label接地圧重量合計2.Text = Format(Val(Text接地圧上屋重量2.Text) + Val(Label接地圧基礎重量.Text), ml.kfa)
     End Sub
 
     Private Sub 接地圧計算_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button接地圧計算.Click
@@ -251,32 +251,32 @@ Partial Public Class betakiso
         Label接地圧長期σ1.Text = Label接地圧重量合計1.Text
         Label接地圧長期σ2.Text = Label接地圧重量合計2.Text
         If Val(Label接地圧長期σ1.Text) <= Val(Text許容支持力度.Text) Then
-            Label長期接地圧検討1.Text = Υι() & Val(Text許容支持力度.Text) & Υκ()
+            Label長期接地圧検討1.Text = ml.Υι() & Val(Text許容支持力度.Text) & ml.Υκ()
         Else
-            Label長期接地圧検討1.Text = Υλ() & Val(Text許容支持力度.Text) & Υμ()
+            Label長期接地圧検討1.Text = ml.Υλ() & Val(Text許容支持力度.Text) & ml.Υμ()
         End If
         If Val(Label接地圧長期σ2.Text) <= Val(Text許容支持力度.Text) Then
-            Label長期接地圧検討2.Text = Υι() & Val(Text許容支持力度.Text) & Υκ()
+            Label長期接地圧検討2.Text = ml.Υι() & Val(Text許容支持力度.Text) & ml.Υκ()
         Else
-            Label長期接地圧検討2.Text = Υλ() & Val(Text許容支持力度.Text) & Υμ()
+            Label長期接地圧検討2.Text = ml.Υλ() & Val(Text許容支持力度.Text) & ml.Υμ()
         End If
 
         If Check短期接地圧検討.Checked = True Then
             ' Short-term pressure is the long-term weight total plus the copied horizontal value
             ' Label接地圧Wh.
-            Label接地圧短期σ1.Text = Format(Val(Label接地圧重量合計1.Text) + Val(Label接地圧Wh.Text), kfa)
-            Label接地圧短期σ2.Text = Format(Val(Label接地圧重量合計2.Text) + Val(Label接地圧Wh.Text), kfa)
+            Label接地圧短期σ1.Text = Format(Val(Label接地圧重量合計1.Text) + Val(Label接地圧Wh.Text), ml.kfa)
+            Label接地圧短期σ2.Text = Format(Val(Label接地圧重量合計2.Text) + Val(Label接地圧Wh.Text), ml.kfa)
             ' The short-term limit is twice the allowable bearing capacity. 50 allows short-term
             ' pressure up to 100.
             If Val(Label接地圧短期σ1.Text) <= Val(Text許容支持力度.Text) * 2 Then
-                Label短期接地圧検討1.Text = Υι() & Val(Text許容支持力度.Text) * 2 & Υκ()
+                Label短期接地圧検討1.Text = ml.Υι() & Val(Text許容支持力度.Text) * 2 & ml.Υκ()
             Else
-                Label短期接地圧検討1.Text = Υλ() & Val(Text許容支持力度.Text) * 2 & Υμ()
+                Label短期接地圧検討1.Text = ml.Υλ() & Val(Text許容支持力度.Text) * 2 & ml.Υμ()
             End If
             If Val(Label接地圧短期σ2.Text) <= Val(Text許容支持力度.Text) * 2 Then
-                Label短期接地圧検討2.Text = Υι() & Val(Text許容支持力度.Text) * 2 & Υκ()
+                Label短期接地圧検討2.Text = ml.Υι() & Val(Text許容支持力度.Text) * 2 & ml.Υκ()
             Else
-                Label短期接地圧検討2.Text = Υλ() & Val(Text許容支持力度.Text) * 2 & Υμ()
+                Label短期接地圧検討2.Text = ml.Υλ() & Val(Text許容支持力度.Text) * 2 & ml.Υμ()
             End If
         Else
             Label接地圧短期σ1.Text = ""
@@ -309,15 +309,15 @@ Partial Public Class betakiso
         Dim S1, S2 As Single
         If Radio水平階数1.Checked = True Then
             If Text水平スラブL11.Text = "" Or Text水平スラブL12.Text = "" Then
-                MessageBox.Show(Υη(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) : Exit Sub
+                MessageBox.Show(ml.Υη(), ml.ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) : Exit Sub
             ElseIf Val(Text水平スラブL11.Text) > 50 Or Val(Text水平スラブL12.Text) > 50 Then
-                MessageBox.Show(Υθ(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) : Exit Sub
+                MessageBox.Show(ml.Υθ(), ml.ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) : Exit Sub
             End If
         ElseIf Radio水平階数2.Checked = True Then
             If Text水平スラブL11.Text = "" Or Text水平スラブL12.Text = "" Or Text水平スラブL21.Text = "" Or Text水平スラブL22.Text = "" Then
-                MessageBox.Show(Υη(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) : Exit Sub
+                MessageBox.Show(ml.Υη(), ml.ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) : Exit Sub
             ElseIf Val(Text水平スラブL11.Text) > 50 Or Val(Text水平スラブL12.Text) > 50 Or Val(Text水平スラブL21.Text) > 50 Or Val(Text水平スラブL22.Text) > 50 Then
-                MessageBox.Show(Υθ(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) : Exit Sub
+                MessageBox.Show(ml.Υθ(), ml.ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) : Exit Sub
             End If
         End If
 
@@ -326,9 +326,9 @@ Partial Public Class betakiso
         ' Fix rounds up whenever the remainder is at least 0.1 of a hundredth. With 1 and 1, 1 / 6
         ' * 100 = 16.67, plus 0.9 is 17.57, Fix 17, so 0.17. With 3 and 4, 3 * 16 / 6 = 8.00
         ' exactly.
-        Label水平スラブZ1.Text = Format(Fix(S1 * S2 ^ 2 / 6 * 100 + 0.9) / 100, kfa)
+        Label水平スラブZ1.Text = Format(Fix(S1 * S2 ^ 2 / 6 * 100 + 0.9) / 100, ml.kfa)
         ' This is the same formula with the two lengths swapped, giving the modulus about the
         ' other axis. It also reads only L11 and L12.
-        Label水平スラブZ2.Text = Format(Fix(S2 * S1 ^ 2 / 6 * 100 + 0.9) / 100, kfa)
+        Label水平スラブZ2.Text = Format(Fix(S2 * S1 ^ 2 / 6 * 100 + 0.9) / 100, ml.kfa)
     End Sub
 End Class
