@@ -9587,6 +9587,7 @@ Partial Public Class betakiso
         Me.Buttonベタ基礎印刷全選択.Name = "Buttonベタ基礎印刷全選択"
         Me.Buttonベタ基礎印刷全選択.Size = New System.Drawing.Size(130, 24)
         Me.Buttonベタ基礎印刷全選択.TabIndex = 1044
+        Me.Buttonベタ基礎印刷全選択.Text = ml.mzl()
         Me.Buttonベタ基礎印刷全選択.UseVisualStyleBackColor = True
         '
         'Label397
@@ -9906,10 +9907,6 @@ Partial Public Class betakiso
         'LineShape90
         '
         Me.LineShape90.Name = "LineShape90"
-        '
-        'Numeric部数
-        '
-        Me.Numeric部数.Minimum = New Decimal(New Integer() {0, 0, 0, 0})
         '
         'PrintDocument1
         '
