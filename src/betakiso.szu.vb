@@ -1272,22 +1272,22 @@ Partial Public Class betakiso
         '
         'TabPage1
         '
-        Me.TabPage1.Controls.Add(Me.Panel接地圧)
+        Me.TabPage1.Controls.Add(Me.Panel水平荷重)
         Me.TabPage1.Location = New System.Drawing.Point(4, 22)
         Me.TabPage1.Name = "TabPage1"
         Me.TabPage1.Size = New System.Drawing.Size(842, 574)
         Me.TabPage1.TabIndex = 0
-        Me.TabPage1.Text = ml.Τї()
+        Me.TabPage1.Text = ml.Τћ()
         Me.TabPage1.UseVisualStyleBackColor = True
         '
         'TabPage2
         '
-        Me.TabPage2.Controls.Add(Me.Panel水平荷重)
+        Me.TabPage2.Controls.Add(Me.Panel接地圧)
         Me.TabPage2.Location = New System.Drawing.Point(4, 22)
         Me.TabPage2.Name = "TabPage2"
         Me.TabPage2.Size = New System.Drawing.Size(842, 574)
         Me.TabPage2.TabIndex = 1
-        Me.TabPage2.Text = ml.Τћ()
+        Me.TabPage2.Text = ml.Τї()
         Me.TabPage2.UseVisualStyleBackColor = True
         '
         'TabPage3
