@@ -448,4 +448,15 @@ ERR_SYORI:
 
     End Sub
 
+    ''' <summary>
+    ''' Copies the four stored tables into the lists that the print pages read, which have the
+    ''' same shapes: Beta接地圧 into bia, Betaスラブ into bib, Beta基礎梁 into bic and Beta人通口 into bid.
+    ''' </summary>
+    Private Sub betakisolist()
+        Array.Copy(Beta接地圧, bia, bia.Length)
+        Array.Copy(Betaスラブ, bib, bib.Length)
+        Array.Copy(Beta基礎梁, bic, bic.Length)
+        Array.Copy(Beta人通口, bid, bid.Length)
+    End Sub
+
 End Class

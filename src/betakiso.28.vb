@@ -1,10 +1,11 @@
 Partial Public Class betakiso
     Inherits System.Windows.Forms.Form
 
-    ' The beam check sheet reads the stored beams (ma.mh.Beta基礎梁) under the name daihyo.
+    ' The beam check sheet reads the beam print list bic (the copy of ma.mh.Beta基礎梁 made by
+    ' betakisolist) under the name daihyo.
     Private ReadOnly Property daihyo As Object(,)
         Get
-            Return ma.mh.Beta基礎梁
+            Return bic
         End Get
     End Property
     Private safedaihyo As Integer
