@@ -5,6 +5,12 @@ Namespace Global.ma
 
     Public Module ml
 
+        Public Function aki1() As String
+            Return String.Empty
+        End Function
+        Public Function akinasi() As String
+            Return String.Empty
+        End Function
         Public Function ApplicationName() As String
             Return String.Empty
         End Function
@@ -12,6 +18,15 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function areaFormat() As String
+            Return String.Empty
+        End Function
+        Public Function Beta階高計算表に前回入力分がある場合は入力済みとなります() As String
+            Return String.Empty
+        End Function
+        Public Function Beta階高計算表は操作手順のように操作してください() As String
+            Return String.Empty
+        End Function
+        Public Function bnBak() As String
             Return String.Empty
         End Function
         Public Function BraceName30() As String
@@ -30,6 +45,12 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function BraceName90Double() As String
+            Return String.Empty
+        End Function
+        Public Function ckmini() As String
+            Return String.Empty
+        End Function
+        Public Function ckmse() As String
             Return String.Empty
         End Function
         Public Function ConvCROCOLOR7() As String
@@ -230,6 +251,9 @@ Namespace Global.ma
         Public Function HSep() As String
             Return String.Empty
         End Function
+        Public Function hunokh() As String
+            Return String.Empty
+        End Function
         Public Function ja1() As String
             Return String.Empty
         End Function
@@ -267,6 +291,12 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function K_TUKARITU() As String
+            Return String.Empty
+        End Function
+        Public Function Kaminama() As String
+            Return String.Empty
+        End Function
+        Public Function Kamisa() As String
             Return String.Empty
         End Function
         Public Function KanaKigou() As String
@@ -794,6 +824,9 @@ Namespace Global.ma
         Public Function koh() As String
             Return String.Empty
         End Function
+        Public Function konge() As String
+            Return String.Empty
+        End Function
         Public Function kow() As String
             Return String.Empty
         End Function
@@ -854,10 +887,46 @@ Namespace Global.ma
         Public Function ksq() As String
             Return String.Empty
         End Function
+        Public Function kt_jyoutan() As String
+            Return String.Empty
+        End Function
+        Public Function kt_nibanme() As String
+            Return String.Empty
+        End Function
+        Public Function kt_sannbanme() As String
+            Return String.Empty
+        End Function
+        Public Function kt_syutsu() As String
+            Return String.Empty
+        End Function
+        Public Function kt_tatesen() As String
+            Return String.Empty
+        End Function
+        Public Function ktblexplt() As String
+            Return String.Empty
+        End Function
+        Public Function ktblMona() As String
+            Return String.Empty
+        End Function
         Public Function kte() As String
             Return String.Empty
         End Function
         Public Function kto() As String
+            Return String.Empty
+        End Function
+        Public Function ktta_hon() As String
+            Return String.Empty
+        End Function
+        Public Function ktta_muki1() As String
+            Return String.Empty
+        End Function
+        Public Function ktta_muki2() As String
+            Return String.Empty
+        End Function
+        Public Function ktta_parokei() As String
+            Return String.Empty
+        End Function
+        Public Function ktta_saguriP() As String
             Return String.Empty
         End Function
         Public Function kty() As String
@@ -2261,6 +2330,9 @@ Namespace Global.ma
         Public Function mjz() As String
             Return String.Empty
         End Function
+        Public Function mk_muki() As String
+            Return String.Empty
+        End Function
         Public Function mka() As String
             Return String.Empty
         End Function
@@ -2445,6 +2517,9 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function mmj() As String
+            Return String.Empty
+        End Function
+        Public Function mmjyo() As String
             Return String.Empty
         End Function
         Public Function mmk() As String
@@ -2906,6 +2981,30 @@ Namespace Global.ma
         Public Function msg() As String
             Return String.Empty
         End Function
+        Public Function MSG101() As String
+            Return String.Empty
+        End Function
+        Public Function MSG102() As String
+            Return String.Empty
+        End Function
+        Public Function MSG103() As String
+            Return String.Empty
+        End Function
+        Public Function MSG104() As String
+            Return String.Empty
+        End Function
+        Public Function MSG105() As String
+            Return String.Empty
+        End Function
+        Public Function MSG147() As String
+            Return String.Empty
+        End Function
+        Public Function MSG151() As String
+            Return String.Empty
+        End Function
+        Public Function MSG158() As String
+            Return String.Empty
+        End Function
         Public Function Msg_109() As String
             Return String.Empty
         End Function
@@ -3221,6 +3320,42 @@ Namespace Global.ma
         Public Function MsgTitleInfo() As String
             Return String.Empty
         End Function
+        Public Function Msgその他複写() As String
+            Return String.Empty
+        End Function
+        Public Function msgスラブ地耐力確認() As String
+            Return String.Empty
+        End Function
+        Public Function msgスラブ水平荷重確認() As String
+            Return String.Empty
+        End Function
+        Public Function msg基礎梁水平荷重確認() As String
+            Return String.Empty
+        End Function
+        Public Function Msg平家複写() As String
+            Return String.Empty
+        End Function
+        Public Function msg接地圧地耐力確認() As String
+            Return String.Empty
+        End Function
+        Public Function msg接地圧水平荷重確認() As String
+            Return String.Empty
+        End Function
+        Public Function msg接地圧簡地耐力確認() As String
+            Return String.Empty
+        End Function
+        Public Function Msg水平荷重同一() As String
+            Return String.Empty
+        End Function
+        Public Function Msg水平荷重変更確認() As String
+            Return String.Empty
+        End Function
+        Public Function Msg水平荷重未計算() As String
+            Return String.Empty
+        End Function
+        Public Function Msg複写確認() As String
+            Return String.Empty
+        End Function
         Public Function msh() As String
             Return String.Empty
         End Function
@@ -3276,6 +3411,12 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function msz() As String
+            Return String.Empty
+        End Function
+        Public Function Mt_nagasa() As String
+            Return String.Empty
+        End Function
+        Public Function Mt_nagasa2() As String
             Return String.Empty
         End Function
         Public Function mta() As String
@@ -3759,6 +3900,9 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function nbt() As String
+            Return String.Empty
+        End Function
+        Public Function nbtbasu() As String
             Return String.Empty
         End Function
         Public Function nbu() As String
@@ -8411,6 +8555,9 @@ Namespace Global.ma
         Public Function sta() As String
             Return String.Empty
         End Function
+        Public Function STATUS_SIZAI() As String
+            Return String.Empty
+        End Function
         Public Function stb() As String
             Return String.Empty
         End Function
@@ -8519,6 +8666,9 @@ Namespace Global.ma
         Public Function suj() As String
             Return String.Empty
         End Function
+        Public Function SUJI_FMT() As String
+            Return String.Empty
+        End Function
         Public Function suk() As String
             Return String.Empty
         End Function
@@ -8538,6 +8688,12 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function suq() As String
+            Return String.Empty
+        End Function
+        Public Function suu() As String
+            Return String.Empty
+        End Function
+        Public Function suv() As String
             Return String.Empty
         End Function
         Public Function tateFontName() As String
@@ -8682,6 +8838,12 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function ttw() As String
+            Return String.Empty
+        End Function
+        Public Function tty() As String
+            Return String.Empty
+        End Function
+        Public Function ttz() As String
             Return String.Empty
         End Function
         Public Function W3T_Joken() As String
@@ -11084,10 +11246,10 @@ Namespace Global.ma
         Public Function Σω() As String
             Return String.Empty
         End Function
-        Public Function Σϊ() As String
+        Public Function ΣΪ() As String
             Return String.Empty
         End Function
-        Public Function Σϋ() As String
+        Public Function ΣΫ() As String
             Return String.Empty
         End Function
         Public Function Σό() As String
@@ -11408,34 +11570,73 @@ Namespace Global.ma
         Public Function Υº() As String
             Return String.Empty
         End Function
+        Public Function Υΐ() As String
+            Return String.Empty
+        End Function
         Public Function ΥΑ() As String
             Return String.Empty
         End Function
         Public Function ΥΒ() As String
             Return String.Empty
         End Function
-        Public Function Υγ() As String
+        Public Function ΥΓ() As String
             Return String.Empty
         End Function
         Public Function Υδ() As String
             Return String.Empty
         End Function
-        Public Function Υε() As String
+        Public Function ΥΕ() As String
             Return String.Empty
         End Function
-        Public Function Υζ() As String
+        Public Function ΥΖ() As String
             Return String.Empty
         End Function
-        Public Function ΥΗ() As String
+        Public Function Υη() As String
             Return String.Empty
         End Function
-        Public Function ΥΘ() As String
+        Public Function Υθ() As String
             Return String.Empty
         End Function
-        Public Function ΥΙ() As String
+        Public Function Υι() As String
             Return String.Empty
         End Function
-        Public Function ΥΚ() As String
+        Public Function Υκ() As String
+            Return String.Empty
+        End Function
+        Public Function Υλ() As String
+            Return String.Empty
+        End Function
+        Public Function Υμ() As String
+            Return String.Empty
+        End Function
+        Public Function Υν() As String
+            Return String.Empty
+        End Function
+        Public Function Υξ() As String
+            Return String.Empty
+        End Function
+        Public Function Υο() As String
+            Return String.Empty
+        End Function
+        Public Function Υπ() As String
+            Return String.Empty
+        End Function
+        Public Function Υρ() As String
+            Return String.Empty
+        End Function
+        Public Function Υς() As String
+            Return String.Empty
+        End Function
+        Public Function Υσ() As String
+            Return String.Empty
+        End Function
+        Public Function Υτ() As String
+            Return String.Empty
+        End Function
+        Public Function Υυ() As String
+            Return String.Empty
+        End Function
+        Public Function ΥΦ() As String
             Return String.Empty
         End Function
         Public Function ΥΧ() As String
@@ -11453,13 +11654,82 @@ Namespace Global.ma
         Public Function ΥΫ() As String
             Return String.Empty
         End Function
-        Public Function Υό() As String
+        Public Function ΥΌ() As String
             Return String.Empty
         End Function
         Public Function Υύ() As String
             Return String.Empty
         End Function
         Public Function Υώ() As String
+            Return String.Empty
+        End Function
+        Public Function Υа() As String
+            Return String.Empty
+        End Function
+        Public Function Υб() As String
+            Return String.Empty
+        End Function
+        Public Function Υв() As String
+            Return String.Empty
+        End Function
+        Public Function Υг() As String
+            Return String.Empty
+        End Function
+        Public Function Υд() As String
+            Return String.Empty
+        End Function
+        Public Function ΥН() As String
+            Return String.Empty
+        End Function
+        Public Function ΥО() As String
+            Return String.Empty
+        End Function
+        Public Function ΥП() As String
+            Return String.Empty
+        End Function
+        Public Function ΥР() As String
+            Return String.Empty
+        End Function
+        Public Function ΥС() As String
+            Return String.Empty
+        End Function
+        Public Function ΥТ() As String
+            Return String.Empty
+        End Function
+        Public Function ΥУ() As String
+            Return String.Empty
+        End Function
+        Public Function ΥФ() As String
+            Return String.Empty
+        End Function
+        Public Function ΥЦ() As String
+            Return String.Empty
+        End Function
+        Public Function ΥЧ() As String
+            Return String.Empty
+        End Function
+        Public Function ΥШ() As String
+            Return String.Empty
+        End Function
+        Public Function ΥЩ() As String
+            Return String.Empty
+        End Function
+        Public Function ΥЪ() As String
+            Return String.Empty
+        End Function
+        Public Function ΥЫ() As String
+            Return String.Empty
+        End Function
+        Public Function ΥЬ() As String
+            Return String.Empty
+        End Function
+        Public Function ΥЭ() As String
+            Return String.Empty
+        End Function
+        Public Function ΥЮ() As String
+            Return String.Empty
+        End Function
+        Public Function ΥЯ() As String
             Return String.Empty
         End Function
         Public Function ΥЁ() As String
@@ -11726,6 +11996,9 @@ Namespace Global.ma
         Public Function サンプル名13() As String
             Return String.Empty
         End Function
+        Public Function データが登録されていません() As String
+            Return String.Empty
+        End Function
         Public Function バージョン前文字() As String
             Return String.Empty
         End Function
@@ -11753,10 +12026,55 @@ Namespace Global.ma
         Public Function ヘルプLoadTitle() As String
             Return String.Empty
         End Function
+        Public Function 一段目下がり() As String
+            Return String.Empty
+        End Function
+        Public Function 一段目下がり寸法() As String
+            Return String.Empty
+        End Function
         Public Function 一点鎖線() As String
             Return String.Empty
         End Function
+        Public Function 上端筋下側二列目の段差は環境設定されます() As String
+            Return String.Empty
+        End Function
+        Public Function 上１段目() As String
+            Return String.Empty
+        End Function
+        Public Function 上１段目寸法() As String
+            Return String.Empty
+        End Function
+        Public Function 上２段目() As String
+            Return String.Empty
+        End Function
+        Public Function 上２段目寸法() As String
+            Return String.Empty
+        End Function
+        Public Function 上３段目() As String
+            Return String.Empty
+        End Function
+        Public Function 上３段目寸法() As String
+            Return String.Empty
+        End Function
+        Public Function 下がり() As String
+            Return String.Empty
+        End Function
+        Public Function 下がりの段数０段です() As String
+            Return String.Empty
+        End Function
+        Public Function 下がり寸法() As String
+            Return String.Empty
+        End Function
         Public Function 下垂壁文字() As String
+            Return String.Empty
+        End Function
+        Public Function 並替登録() As String
+            Return String.Empty
+        End Function
+        Public Function 二段目下がり() As String
+            Return String.Empty
+        End Function
+        Public Function 二段目下がり寸法() As String
             Return String.Empty
         End Function
         Public Function 二点鎖線() As String
@@ -11837,16 +12155,25 @@ Namespace Global.ma
         Public Function 建物重量ﾌｫｰﾑ3_3() As String
             Return String.Empty
         End Function
+        Public Function 手摺壁天端高さH1と水平建物h0と水平建物h1は環境設定されます() As String
+            Return String.Empty
+        End Function
         Public Function 改行() As String
             Return String.Empty
         End Function
         Public Function 梁() As String
             Return String.Empty
         End Function
+        Public Function 水平スラブの項目が無いためXレベル戻し数を入力してください() As String
+            Return String.Empty
+        End Function
         Public Function 求積寸法印刷() As String
             Return String.Empty
         End Function
         Public Function 注() As String
+            Return String.Empty
+        End Function
+        Public Function 注意() As String
             Return String.Empty
         End Function
         Public Function 火() As String
@@ -11865,6 +12192,9 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function 破線() As String
+            Return String.Empty
+        End Function
+        Public Function 確認タイトル() As String
             Return String.Empty
         End Function
         Public Function 程利_復() As String
@@ -11891,6 +12221,18 @@ Namespace Global.ma
         Public Function 表題末尾() As String
             Return String.Empty
         End Function
+        Public Function 複写します() As String
+            Return String.Empty
+        End Function
+        Public Function 複写する行を選択してください() As String
+            Return String.Empty
+        End Function
+        Public Function 複写登録() As String
+            Return String.Empty
+        End Function
+        Public Function 複写確認() As String
+            Return String.Empty
+        End Function
         Public Function 記号_副() As String
             Return String.Empty
         End Function
@@ -11913,6 +12255,24 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function 達率() As String
+            Return String.Empty
+        End Function
+        Public Function 部数初期値() As String
+            Return String.Empty
+        End Function
+        Public Function 配筋案1() As String
+            Return String.Empty
+        End Function
+        Public Function 配筋案2() As String
+            Return String.Empty
+        End Function
+        Public Function 配筋案3() As String
+            Return String.Empty
+        End Function
+        Public Function 配筋案4() As String
+            Return String.Empty
+        End Function
+        Public Function 配筋案5() As String
             Return String.Empty
         End Function
         Public Function 鉄() As String
