@@ -74,9 +74,9 @@ Module mh
     ''' used. If it throws, every later access to any member of the module fails with
     ''' TypeInitializationException for the rest of the run.
     ''' </summary>
-    Public RaTpmB As String = mxr()
-    Public RbcKbPw As String = mxs()
-    Public RbdKbPw As String = mxt()
+    Public RaTpmB As String = ml.mxr()
+    Public RbcKbPw As String = ml.mxs()
+    Public RbdKbPw As String = ml.mxt()
     Public HasiraHutanData(100, 9) ' 6〜
     Public BunkatuData(200, 9) ' 7〜
     Public MensekiData(100, 9) ' 7〜
@@ -239,7 +239,7 @@ Module mh
     Public SumKabeNejiriY(3)
     Public DanryokuHankeiX(3) As Single
     Public DanryokuHankeiY(3) As Single
-    Public abcKbPw As String = mxu()
+    Public abcKbPw As String = ml.mxu()
     Public SumKabeKryoriX(3)
     Public SumKabeKryoriY(3)
     Public HensinKyoriX(3)
@@ -270,7 +270,7 @@ Module mh
     Public SumHukiMenseki(3)
     Public SumBalMenseki(3)
     Public SumOHMenseki(3)
-    Public abdKbPw As String = mxv()
+    Public abdKbPw As String = ml.mxv()
     Public SumPochMenseki(3)
     Public SumKoyauraMenseki(3)
     Public SumKoyauraSakujoMenseki(3)
@@ -311,7 +311,7 @@ Module mh
     Public GosinY(3)
     Public JisinBairitu(2, 8)
     Public KakuSunpo(2, 3)
-    Public abeKbPw As String = mxw()
+    Public abeKbPw As String = ml.mxw()
     Public JisinRyoku(3)
     Public SonotaJisinRyoku(2, 2)
     Public Komoku(11)
@@ -374,7 +374,7 @@ Module mh
     Public YukaBairituHojo2(20, 30)
 
     Public TaihiDRIVE As String = ""
-    Public abfKbPw As String = mxx()
+    Public abfKbPw As String = ml.mxx()
     Public Time_PASSWORD1(3) As String ' V2.1.0.7
     Public HozonCHK As Boolean = True ' V2.1.0.8
     Public stuvwxy As Boolean = True ' V3.0.2.9 ' V3.3.2.8
@@ -393,10 +393,10 @@ Module mh
     Public DxfWidthY(1)
     Public DxfHeightY(1)
     Public DxfLineHaba(6)
-    Public abgKbPw As String = mxy()
-    Public abhKbPw As String = mxz()
-    Public SaTpmB As String = mya()
-    Public GtcMeX As String = myb()
+    Public abgKbPw As String = ml.mxy()
+    Public abhKbPw As String = ml.mxz()
+    Public SaTpmB As String = ml.mya()
+    Public GtcMeX As String = ml.myb()
     Public SaisyoHyoji(4) As Boolean ' V3.3.4.2
     Public SaisyoHyoji1(4) As Boolean ' V3.3.4.2
     Public XWidth1(7)

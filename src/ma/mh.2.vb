@@ -325,16 +325,16 @@ Partial Module mh
         Kanamono1(10) = KankyoSettei(273)
         If KanaKanriCHK = True Then
 
-            KanaITIRAN(0, 0) = mxd()
-            KanaITIRAN(0, 1) = mxe()
-            KanaITIRAN(0, 2) = mxf()
-            KanaITIRAN(0, 3) = mxg()
-            KanaITIRAN(0, 4) = mxh()
-            KanaITIRAN(0, 5) = mxi()
-            KanaITIRAN(0, 6) = mxj()
-            KanaITIRAN(0, 7) = mxk()
-            KanaITIRAN(0, 8) = mxl()
-            KanaITIRAN(0, 9) = mxm()
+            KanaITIRAN(0, 0) = ml.mxd()
+            KanaITIRAN(0, 1) = ml.mxe()
+            KanaITIRAN(0, 2) = ml.mxf()
+            KanaITIRAN(0, 3) = ml.mxg()
+            KanaITIRAN(0, 4) = ml.mxh()
+            KanaITIRAN(0, 5) = ml.mxi()
+            KanaITIRAN(0, 6) = ml.mxj()
+            KanaITIRAN(0, 7) = ml.mxk()
+            KanaITIRAN(0, 8) = ml.mxl()
+            KanaITIRAN(0, 9) = ml.mxm()
             KanaITIRAN(0, 10) = man()
 
         ElseIf KanaKanriCHK = False Then
@@ -1543,7 +1543,7 @@ Partial Module mh
         maincad.Button特殊床倍率保存.ForeColor = Color.LightGray
         maincad.Button特殊床倍率読込.BackColor = Color.FromKnownColor(KnownColor.Control)
         maincad.Button特殊床倍率保存.BackColor = Color.FromKnownColor(KnownColor.Control)
-        maincad.Labelせん断力C0.Text = mxq()
+        maincad.Labelせん断力C0.Text = ml.mxq()
 
         maincad.Text建物高h.Text = ""
         maincad.Text建物最高高.Text = ""

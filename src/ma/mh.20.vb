@@ -480,13 +480,13 @@ RETUO1:
         ' The flags collect over all rows, so each warning appears at most once per axis and side,
         ' not once per row.
         If ChkSeFrom = 1 Then
-            MessageBox.Show(mva, ғ, MessageBoxButtons.OK, _
+            MessageBox.Show(ml.mva, ғ, MessageBoxButtons.OK, _
                      MessageBoxIcon.Information, _
                      MessageBoxDefaultButton.Button1)
         End If
 
         If ChkSeTo = 1 Then
-            MessageBox.Show(mvb, ғ, MessageBoxButtons.OK, _
+            MessageBox.Show(ml.mvb, ғ, MessageBoxButtons.OK, _
                      MessageBoxIcon.Information, _
                      MessageBoxDefaultButton.Button1)
         End If
@@ -625,13 +625,13 @@ RETUO4:
         Next
 
         If ChkSeFrom = 1 Then
-            MessageBox.Show(mvc, ғ, MessageBoxButtons.OK, _
+            MessageBox.Show(ml.mvc, ғ, MessageBoxButtons.OK, _
                      MessageBoxIcon.Information, _
                      MessageBoxDefaultButton.Button1)
         End If
 
         If ChkSeTo = 1 Then
-            MessageBox.Show(mvd, ғ, MessageBoxButtons.OK, _
+            MessageBox.Show(ml.mvd, ғ, MessageBoxButtons.OK, _
                      MessageBoxIcon.Information, _
                      MessageBoxDefaultButton.Button1)
         End If
@@ -768,13 +768,13 @@ RETUO7:
         Next
 
         If ChkSeFrom = 1 Then
-            MessageBox.Show(mve, ғ, MessageBoxButtons.OK, _
+            MessageBox.Show(ml.mve, ғ, MessageBoxButtons.OK, _
                      MessageBoxIcon.Information, _
                      MessageBoxDefaultButton.Button1)
         End If
 
         If ChkSeTo = 1 Then
-            MessageBox.Show(mvf, ғ, MessageBoxButtons.OK, _
+            MessageBox.Show(ml.mvf, ғ, MessageBoxButtons.OK, _
                      MessageBoxIcon.Information, _
                      MessageBoxDefaultButton.Button1)
         End If
@@ -912,13 +912,13 @@ RETU1:
         Next
 
         If ChkSeFrom = 1 Then
-            MessageBox.Show(mvg, ғ, MessageBoxButtons.OK, _
+            MessageBox.Show(ml.mvg, ғ, MessageBoxButtons.OK, _
                      MessageBoxIcon.Information, _
                      MessageBoxDefaultButton.Button1)
         End If
 
         If ChkSeTo = 1 Then
-            MessageBox.Show(mvh, ғ, MessageBoxButtons.OK, _
+            MessageBox.Show(ml.mvh, ғ, MessageBoxButtons.OK, _
                      MessageBoxIcon.Information, _
                      MessageBoxDefaultButton.Button1)
         End If

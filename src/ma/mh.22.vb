@@ -57,7 +57,7 @@ Partial Module mh
                 YukaNoAns = ""
                 YukaNoAns2 = ""
                 YukaNoAns2 = YukaBairituKeisan1X(ix, 16)
-                If YukaNoAns2 <> "" And YukaNoAns2 <> luz() Then
+                If YukaNoAns2 <> "" And YukaNoAns2 <> ml.luz() Then
                     ' Only the text before the first khk() is taken as the number. With no khk()
                     ' the whole cell is used.
                     If InStr(YukaNoAns2, khk()) > 0 Then
@@ -76,7 +76,7 @@ Partial Module mh
                 YukaNoAns = ""
                 YukaNoAns2 = ""
                 YukaNoAns2 = YukaBairituKeisan1X(ix, 20)
-                If YukaNoAns2 <> "" And YukaNoAns2 <> luz() Then
+                If YukaNoAns2 <> "" And YukaNoAns2 <> ml.luz() Then
                     If InStr(YukaNoAns2, khk()) > 0 Then
                         YukaNoAns = Left(YukaNoAns2, InStr(YukaNoAns2, khk()) - 1)
                     Else
@@ -92,7 +92,7 @@ Partial Module mh
                 YukaNoAns = ""
                 YukaNoAns2 = ""
                 YukaNoAns2 = YukaBairituKeisan1Y(ix, 16)
-                If YukaNoAns2 <> "" And YukaNoAns2 <> luz() Then
+                If YukaNoAns2 <> "" And YukaNoAns2 <> ml.luz() Then
                     If InStr(YukaNoAns2, khk()) > 0 Then
                         YukaNoAns = Left(YukaNoAns2, InStr(YukaNoAns2, khk()) - 1)
                     Else
@@ -107,7 +107,7 @@ Partial Module mh
                 YukaNoAns = ""
                 YukaNoAns2 = ""
                 YukaNoAns2 = YukaBairituKeisan1Y(ix, 20)
-                If YukaNoAns2 <> "" And YukaNoAns2 <> luz() Then
+                If YukaNoAns2 <> "" And YukaNoAns2 <> ml.luz() Then
                     If InStr(YukaNoAns2, khk()) > 0 Then
                         YukaNoAns = Left(YukaNoAns2, InStr(YukaNoAns2, khk()) - 1)
                     Else
@@ -124,7 +124,7 @@ Partial Module mh
                 YukaNoAns = ""
                 YukaNoAns2 = ""
                 YukaNoAns2 = YukaBairituKeisan2X(ix, 16)
-                If YukaNoAns2 <> "" And YukaNoAns2 <> luz() Then
+                If YukaNoAns2 <> "" And YukaNoAns2 <> ml.luz() Then
                     If InStr(YukaNoAns2, khk()) > 0 Then
                         YukaNoAns = Left(YukaNoAns2, InStr(YukaNoAns2, khk()) - 1)
                     Else
@@ -139,7 +139,7 @@ Partial Module mh
                 YukaNoAns = ""
                 YukaNoAns2 = ""
                 YukaNoAns2 = YukaBairituKeisan2X(ix, 20)
-                If YukaNoAns2 <> "" And YukaNoAns2 <> luz() Then
+                If YukaNoAns2 <> "" And YukaNoAns2 <> ml.luz() Then
                     If InStr(YukaNoAns2, khk()) > 0 Then
                         YukaNoAns = Left(YukaNoAns2, InStr(YukaNoAns2, khk()) - 1)
                     Else
@@ -155,7 +155,7 @@ Partial Module mh
                 YukaNoAns = ""
                 YukaNoAns2 = ""
                 YukaNoAns2 = YukaBairituKeisan2Y(ix, 16)
-                If YukaNoAns2 <> "" And YukaNoAns2 <> luz() Then
+                If YukaNoAns2 <> "" And YukaNoAns2 <> ml.luz() Then
                     If InStr(YukaNoAns2, khk()) > 0 Then
                         YukaNoAns = Left(YukaNoAns2, InStr(YukaNoAns2, khk()) - 1)
                     Else
@@ -170,7 +170,7 @@ Partial Module mh
                 YukaNoAns = ""
                 YukaNoAns2 = ""
                 YukaNoAns2 = YukaBairituKeisan2Y(ix, 20)
-                If YukaNoAns2 <> "" And YukaNoAns2 <> luz() Then
+                If YukaNoAns2 <> "" And YukaNoAns2 <> ml.luz() Then
                     If InStr(YukaNoAns2, khk()) > 0 Then
                         YukaNoAns = Left(YukaNoAns2, InStr(YukaNoAns2, khk()) - 1)
                     Else

@@ -162,16 +162,16 @@ TORISIN:
 
     Public Sub 柱負担検討2()
         '柱負担検討ツールを開く
-        maincad.Text柱負担せん断力.Text = 耐力壁倍率()
+        maincad.Text柱負担せん断力.Text = ml.耐力壁倍率()
         maincad.Label小径地盤種別考慮.Visible = False
         ' Any setting below 1, including zero and negatives, falls back to 軟弱地盤低減係数(). Only a
         ' setting of 1 or more is shown as set.
         If Val(KankyoSettei(85)) = 0 Then '指定なし
-            maincad.Text柱負担Z.Text = 軟弱地盤低減係数()
+            maincad.Text柱負担Z.Text = ml.軟弱地盤低減係数()
         ElseIf Val(KankyoSettei(85)) < 1 Then
-            maincad.Text柱負担Z.Text = 軟弱地盤低減係数()
+            maincad.Text柱負担Z.Text = ml.軟弱地盤低減係数()
         Else
-            maincad.Text柱負担Z.Text = Format(Val(KankyoSettei(85)), 建築面積計算書面積表示())
+            maincad.Text柱負担Z.Text = Format(Val(KankyoSettei(85)), ml.建築面積計算書面積表示())
         End If
         ' Red above 1, blue below 1, black at exactly 1.
         If Val(maincad.Text柱負担Z.Text) > 1 Then
@@ -187,10 +187,10 @@ TORISIN:
         ' Read back from the displayed text, so the stored value carries any rounding from the
         ' format.
         Def地震地域係数 = Val(maincad.Text柱負担Z.Text)
-        maincad.Text柱負担Rt.Text = Ｒｔ
+        maincad.Text柱負担Rt.Text = ml.Ｒｔ
         maincad.Label柱負担床面積比.Text = ""
 
-        maincad.Text柱負担外壁開口率.Text = 開口率計算()
+        maincad.Text柱負担外壁開口率.Text = ml.開口率計算()
         maincad.Text柱負担面積.Text = ""
         maincad.Text詳細柱負担負担面積.Text = ""
 
@@ -242,22 +242,22 @@ TORISIN:
     ''' </summary>
     Public Sub 柱負担検討3()
         '柱負担検討ツールを開く
-        maincad.Text柱負担せん断力.Text = 耐力壁倍率()
+        maincad.Text柱負担せん断力.Text = ml.耐力壁倍率()
         maincad.Label小径地盤種別考慮.Visible = False
         If Val(KankyoSettei(85)) = 0 Then '指定なし
-            maincad.Text柱負担Z.Text = 軟弱地盤低減係数()
+            maincad.Text柱負担Z.Text = ml.軟弱地盤低減係数()
         ElseIf Val(KankyoSettei(85)) < 1 Then
-            maincad.Text柱負担Z.Text = 軟弱地盤低減係数()
+            maincad.Text柱負担Z.Text = ml.軟弱地盤低減係数()
         Else
-            maincad.Text柱負担Z.Text = Format(Val(KankyoSettei(85)), 建築面積計算書面積表示())
+            maincad.Text柱負担Z.Text = Format(Val(KankyoSettei(85)), ml.建築面積計算書面積表示())
         End If
         Def地震地域係数 = Val(maincad.Text柱負担Z.Text)
-        maincad.Text柱負担Rt.Text = 軟弱地盤低減係数()
+        maincad.Text柱負担Rt.Text = ml.軟弱地盤低減係数()
         maincad.Label柱負担床面積比.Text = ""
 
-        maincad.Text柱負担外壁開口率.Text = 開口率計算()
-        maincad.Text柱負担面積.Text = 面積配置()   'CAD入力
-        maincad.Text詳細柱負担負担面積.Text = 面積配置()   '詳細計算
+        maincad.Text柱負担外壁開口率.Text = ml.開口率計算()
+        maincad.Text柱負担面積.Text = ml.面積配置()   'CAD入力
+        maincad.Text詳細柱負担負担面積.Text = ml.面積配置()   '詳細計算
 
         maincad.Text柱負担２階短辺.Text = ""
         maincad.Text柱負担２階長辺.Text = ""

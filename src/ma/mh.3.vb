@@ -101,7 +101,7 @@ Partial Module mh
         maincad.Text屋根仕上重量32.Text = Format(ChitairyokuKankyo(11), kfa)
         maincad.Text屋根仕上重量33.Text = Format(ChitairyokuKankyo(12), kfa)
         maincad.Text屋根仕上重量34.Text = Format(ChitairyokuKankyo(24), kfa)
-        maincad.Text屋根勾配係数3.Text = mwq()
+        maincad.Text屋根勾配係数3.Text = ml.mwq()
         maincad.Text軒の出係数3.Text = lwk()
 
         maincad.Text屋根単位重量3.Text = ""
@@ -254,7 +254,7 @@ Partial Module mh
         maincad.Text簡Ｒ小屋長積載.Text = mws()
         maincad.Text簡Ｒ小屋長荷重計.Text = ""
         maincad.Label簡Ｒ小屋長重量.Text = ""
-        maincad.Text簡Ｒ小屋地積載.Text = mwt()
+        maincad.Text簡Ｒ小屋地積載.Text = ml.mwt()
         maincad.Text簡Ｒ小屋地荷重計.Text = ""
         maincad.Label簡Ｒ小屋地重量.Text = ""
 
@@ -270,7 +270,7 @@ Partial Module mh
         maincad.Text簡１小屋長積載.Text = mws()
         maincad.Text簡１小屋長荷重計.Text = ""
         maincad.Label簡１小屋長重量.Text = ""
-        maincad.Text簡１小屋地積載.Text = mwt()
+        maincad.Text簡１小屋地積載.Text = ml.mwt()
         maincad.Text簡１小屋地荷重計.Text = ""
         maincad.Label簡１小屋地重量.Text = ""
         maincad.Text簡２内荷重.Text = ""
@@ -279,7 +279,7 @@ Partial Module mh
         maincad.Label簡２壁重量.Text = ""
         maincad.Text簡２壁床面積.Text = ""
         maincad.Text簡２壁開荷重.Text = ""
-        maincad.Text簡２壁内壁単位.Text = mwu()
+        maincad.Text簡２壁内壁単位.Text = ml.mwu()
         maincad.Text簡２壁外壁単位.Text = ""
         maincad.Text簡１小屋荷重2.Text = mwr()
         maincad.Text簡１小屋面積2.Text = ""
@@ -291,7 +291,7 @@ Partial Module mh
         maincad.Text簡２床地積載.Text = ""
         maincad.Text簡２床地荷重計.Text = ""
         maincad.Label簡２床地重量.Text = ""
-        maincad.Text簡２バ荷重.Text = mwv()
+        maincad.Text簡２バ荷重.Text = ml.mwv()
 
         maincad.Text簡２バ長積載.Text = mws()
 
@@ -299,7 +299,7 @@ Partial Module mh
         maincad.Label簡２バ長重量.Text = ""
         maincad.Text簡２バ面積.Text = ""
 
-        maincad.Text簡２バ地積載.Text = mwt()
+        maincad.Text簡２バ地積載.Text = ml.mwt()
         maincad.Text簡２バ地積荷重計.Text = ""
         maincad.Label簡２バ地重量.Text = ""
 
@@ -309,14 +309,14 @@ Partial Module mh
         maincad.Label簡１壁重量.Text = ""
         maincad.Text簡１壁床面積.Text = ""
         maincad.Text簡１壁開荷重.Text = ""
-        maincad.Text簡１壁内壁単位.Text = mwu()
+        maincad.Text簡１壁内壁単位.Text = ml.mwu()
         maincad.Text簡１壁外壁単位.Text = ""
-        maincad.Text簡１床荷重.Text = mww()
+        maincad.Text簡１床荷重.Text = ml.mww()
         maincad.Text簡１床長積載.Text = mws()
         maincad.Text簡１床長荷重計.Text = ""
         maincad.Label簡１床長重量.Text = ""
         maincad.Text簡１床面積.Text = ""
-        maincad.Text簡１床地積載.Text = mwt()
+        maincad.Text簡１床地積載.Text = ml.mwt()
         maincad.Text簡１床地荷重計.Text = ""
         maincad.Label簡１床地重量.Text = ""
         ' Checking the first button in each group clears the other buttons that share its

@@ -100,7 +100,7 @@ Partial Module mh
 
                 ' Only the label depends on whether the thickness is 5. The size cell is filled
                 ' the same way in both cases.
-                KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0), number1)
+                KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0), ml.number1)
 
             Case 5, 6
 
@@ -188,7 +188,7 @@ Partial Module mh
                 KabeSiyoList(0, 0) = "シングル"
                 ' Type 8 shows the single layer with 0.5 deducted. For example, a thickness of 3
                 ' shows 2.5 before number1 formatting.
-                KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 0.5, number1)
+                KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 0.5, ml.number1)
 
                 If TutinuriKABEChk Then
                     KabeSiyoList(1, 0) = "［内］土壁"
@@ -212,37 +212,37 @@ Partial Module mh
 
                         KabeSiyoList(1, 0) = "化粧合板"
                         KabeSiyoList(1, 1) = "化粧材"
-                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 1.5, number1)
+                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 1.5, ml.number1)
 
                     Case 3
 
                         KabeSiyoList(1, 0) = "土壁［内］"
                         KabeSiyoList(1, 1) = "4寸基礎"
-                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 2, number1)
+                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 2, ml.number1)
 
                     Case 3.5
 
                         KabeSiyoList(1, 0) = "土壁［内］"
                         KabeSiyoList(1, 1) = "4寸基礎"
-                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 2, number1)
+                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 2, ml.number1)
 
                     Case 4
 
                         KabeSiyoList(1, 0) = "化粧合板"
                         KabeSiyoList(1, 1) = "化粧材"
-                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 1.5, number1)
+                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 1.5, ml.number1)
 
                     Case 4.5
 
                         KabeSiyoList(1, 0) = "土壁［内］"
                         KabeSiyoList(1, 1) = "4寸基礎"
-                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 2, number1)
+                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 2, ml.number1)
 
                     Case 5
 
                         KabeSiyoList(1, 0) = "土壁"
                         KabeSiyoList(1, 1) = "6寸基礎"
-                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 3, number1)
+                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 3, ml.number1)
 
                 End Select
 
@@ -253,7 +253,7 @@ Partial Module mh
                 KabeSiyoList(0, 0) = "シングル"
                 KabeSiyoList(1, 0) = "土壁"
                 KabeSiyoList(1, 1) = "6寸基礎"
-                KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 3, number1)
+                KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 3, ml.number1)
 
             ' All three rows are used here: row 0 is the single layer, row 1 is the mud wall and
             ' row 2 is the layer chosen by thickness. The deduction is 2 for 化粧合板 and 2.5 for
@@ -276,31 +276,31 @@ Partial Module mh
 
                         KabeSiyoList(2, 0) = "化粧合板"
                         KabeSiyoList(2, 1) = "化粧材"
-                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 2, number1)
+                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 2, ml.number1)
 
                     Case 3.5
 
                         KabeSiyoList(2, 0) = "化粧合板"
                         KabeSiyoList(2, 1) = "化粧材"
-                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 2, number1)
+                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 2, ml.number1)
 
                     Case 4
 
                         KabeSiyoList(2, 0) = "化粧合板"
                         KabeSiyoList(2, 1) = "化粧材"
-                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 2, number1)
+                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 2, ml.number1)
 
                     Case 4.5
 
                         KabeSiyoList(2, 0) = "化粧合板"
                         KabeSiyoList(2, 1) = "化粧材"
-                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 2, number1)
+                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 2, ml.number1)
 
                     Case 5
 
                         KabeSiyoList(2, 0) = "土壁［内］"
                         KabeSiyoList(2, 1) = "4寸基礎"
-                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 2.5, number1)
+                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 2.5, ml.number1)
 
                 End Select
 
@@ -314,31 +314,31 @@ Partial Module mh
 
                         KabeSiyoList(1, 0) = "化粧合板"
                         KabeSiyoList(1, 1) = "化粧材"
-                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 1.5, number1)
+                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 1.5, ml.number1)
 
                     Case 3.5
 
                         KabeSiyoList(1, 0) = "化粧合板"
                         KabeSiyoList(1, 1) = "化粧材"
-                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 1.5, number1)
+                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 1.5, ml.number1)
 
                     Case 4
 
                         KabeSiyoList(1, 0) = "土壁［内］"
                         KabeSiyoList(1, 1) = "4寸基礎"
-                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 2, number1)
+                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 2, ml.number1)
 
                     Case 4.5
 
                         KabeSiyoList(1, 0) = "土壁［内］"
                         KabeSiyoList(1, 1) = "4寸基礎"
-                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 2, number1)
+                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 2, ml.number1)
 
                     Case 5
 
                         KabeSiyoList(1, 0) = "土壁［内］"
                         KabeSiyoList(1, 1) = "4寸基礎"
-                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 2, number1)
+                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 2, ml.number1)
 
                 End Select
 
@@ -362,19 +362,19 @@ Partial Module mh
 
                         KabeSiyoList(2, 0) = "土壁［内］"
                         KabeSiyoList(2, 1) = "4寸基礎"
-                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 2.5, number1)
+                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 2.5, ml.number1)
 
                     Case 4
 
                         KabeSiyoList(2, 0) = "土壁［内］"
                         KabeSiyoList(2, 1) = "4寸基礎"
-                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 2.5, number1)
+                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 2.5, ml.number1)
 
                     Case 4.5
 
                         KabeSiyoList(2, 0) = "土壁［内］"
                         KabeSiyoList(2, 1) = "4寸基礎"
-                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 2.5, number1)
+                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 2.5, ml.number1)
 
                 End Select
 
@@ -385,7 +385,7 @@ Partial Module mh
                 KabeSiyoList(0, 0) = "シングル"
                 KabeSiyoList(1, 0) = "土壁［外］"
                 KabeSiyoList(1, 1) = "3寸基礎"
-                KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 4, number1)
+                KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 4, ml.number1)
 
             ' Only a thickness of exactly 0.5 follows the mud-wall option and shows "9". Any other
             ' thickness always gets the inner label and shows the raw thickness.
@@ -408,7 +408,7 @@ Partial Module mh
 
                     KabeSiyoList(0, 0) = "［内］土壁"
 
-                    KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0), number1)
+                    KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0), ml.number1)
 
                 End If
 
@@ -428,55 +428,55 @@ Partial Module mh
 
                         KabeSiyoList(1, 0) = "化粧合板"
                         KabeSiyoList(1, 1) = "化粧材"
-                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 1.5, number1)
+                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 1.5, ml.number1)
 
                     Case 2
 
                         KabeSiyoList(1, 0) = "化粧合板"
                         KabeSiyoList(1, 1) = "化粧材寸6寸勾配"
-                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 1.5, number1)
+                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 1.5, ml.number1)
 
                     Case 3
 
                         KabeSiyoList(1, 0) = "土壁"
                         KabeSiyoList(1, 1) = "6寸基礎"
-                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 3, number1)
+                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 3, ml.number1)
 
                     Case 4
 
                         KabeSiyoList(1, 0) = "土壁［内］"
                         KabeSiyoList(1, 1) = "4寸基礎"
-                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 2, number1)
+                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 2, ml.number1)
 
                     Case 5
 
                         KabeSiyoList(1, 0) = "土壁［内］"
                         KabeSiyoList(1, 1) = "4寸基礎"
-                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 2, number1)
+                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 2, ml.number1)
 
                     Case 6
 
                         KabeSiyoList(1, 0) = "土壁［外］"
                         KabeSiyoList(1, 1) = "3寸基礎"
-                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 4, number1)
+                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 4, ml.number1)
 
                     Case 7
 
                         KabeSiyoList(1, 0) = "土壁"
                         KabeSiyoList(1, 1) = "6寸基礎"
-                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 3, number1)
+                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 3, ml.number1)
 
                     Case 8
 
                         KabeSiyoList(1, 0) = "土壁"
                         KabeSiyoList(1, 1) = "6寸基礎"
-                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 3, number1)
+                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 3, ml.number1)
 
                     Case 9
 
                         KabeSiyoList(1, 0) = "すじかい"
                         KabeSiyoList(1, 1) = "105角"
-                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 5, number1)
+                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 5, ml.number1)
 
                 End Select
 
@@ -616,7 +616,7 @@ Partial Module mh
             Case 46
 
                 KabeSiyoList(0, 0) = "シングル"
-                KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 1, number1)
+                KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 1, ml.number1)
                 KabeSiyoList(1, 0) = "基準：表"
                 KabeSiyoList(1, 1) = "化粧合板"
 
@@ -624,7 +624,7 @@ Partial Module mh
             Case 47
 
                 KabeSiyoList(0, 0) = "シングル"
-                KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 1.5, number1)
+                KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 1.5, ml.number1)
                 KabeSiyoList(1, 0) = "両方"
                 KabeSiyoList(1, 1) = "5寸6寸"
 
@@ -642,25 +642,25 @@ Partial Module mh
 
                         KabeSiyoList(2, 0) = "化粧合板萩5寸6寸"
                         KabeSiyoList(2, 1) = "化粧貫46"
-                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 2.5, number1)
+                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 2.5, ml.number1)
 
                     Case 4
 
                         KabeSiyoList(2, 0) = "化粧合板萩5寸6寸"
                         KabeSiyoList(2, 1) = "化粧貫46"
-                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 2.5, number1)
+                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 2.5, ml.number1)
 
                     Case 4.5
 
                         KabeSiyoList(2, 0) = "化粧合板萩5寸6寸"
                         KabeSiyoList(2, 1) = "化粧貫46"
-                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 2.5, number1)
+                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 2.5, ml.number1)
 
                     Case 5
 
                         KabeSiyoList(2, 0) = "化粧合板萩5寸6寸"
                         KabeSiyoList(2, 1) = "化粧貫46"
-                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 2.5, number1)
+                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 2.5, ml.number1)
 
                 End Select
 
@@ -678,19 +678,19 @@ Partial Module mh
 
                         KabeSiyoList(2, 0) = "化粧合板萩5寸6寸"
                         KabeSiyoList(2, 1) = "化粧貫46"
-                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 3, number1)
+                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 3, ml.number1)
 
                     Case 4.5
 
                         KabeSiyoList(2, 0) = "化粧合板萩5寸6寸"
                         KabeSiyoList(2, 1) = "化粧貫46"
-                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 3, number1)
+                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 3, ml.number1)
 
                     Case 5
 
                         KabeSiyoList(2, 0) = "化粧合板萩5寸6寸"
                         KabeSiyoList(2, 1) = "化粧貫46"
-                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 3, number1)
+                        KabeSiyoList(0, 1) = Format(KabeSiyoDB(MMM, 0) - 3, ml.number1)
 
                 End Select
 

@@ -410,7 +410,7 @@ Partial Module mh
         'Form上の重量表示データをセット
         maincad.Text屋根仕上重量34.Text = Format(ChitairyokuKankyo(24), kfa)
         '係数テキストボックスにセット
-        maincad.Text屋根勾配係数3.Text = mwq()
+        maincad.Text屋根勾配係数3.Text = ml.mwq()
         'テキストボックスにセット
         maincad.Text軒の出係数3.Text = lwk()
         'Form上の重量表示データをクリア
@@ -592,19 +592,19 @@ Partial Module mh
         'テキストボックスに表示
         maincad.Text屋根仕上Ｒ層.Text = mwx()
         'テキストボックスに表示
-        maincad.Text外壁仕上Ｒ層.Text = mwy()
+        maincad.Text外壁仕上Ｒ層.Text = ml.mwy()
         'テキストボックスに表示
-        maincad.Text内壁仕上Ｒ層.Text = mwz()
+        maincad.Text内壁仕上Ｒ層.Text = ml.mwz()
         'テキストボックスに表示
         maincad.Text小屋裏仕上Ｒ層.Text = ChitairyokuSiyo(1)
         'テキストボックスに表示
         maincad.Text屋根仕上２層.Text = mwx()
         'テキストボックスに表示
-        maincad.Text外壁仕上２層.Text = mwy()
+        maincad.Text外壁仕上２層.Text = ml.mwy()
         'テキストボックスに表示
-        maincad.Text内壁仕上２層.Text = mwz()
+        maincad.Text内壁仕上２層.Text = ml.mwz()
         'テキストボックスに表示
-        maincad.Text住居床仕上２層.Text = mxa()
+        maincad.Text住居床仕上２層.Text = ml.mxa()
         'テキストボックスに表示
         maincad.Textバル仕上２層.Text = ChitairyokuSiyo(2)
         'テキストボックスに表示
@@ -657,7 +657,7 @@ Partial Module mh
         maincad.Text簡Ｒ小屋長積載.Text = mws()
         maincad.Text簡Ｒ小屋長荷重計.Text = ""
         maincad.Label簡Ｒ小屋長重量.Text = ""
-        maincad.Text簡Ｒ小屋地積載.Text = mwt()
+        maincad.Text簡Ｒ小屋地積載.Text = ml.mwt()
         maincad.Text簡Ｒ小屋地荷重計.Text = ""
         maincad.Label簡Ｒ小屋地重量.Text = ""
 
@@ -676,7 +676,7 @@ Partial Module mh
         maincad.Text簡１小屋長積載.Text = mws()
         maincad.Text簡１小屋長荷重計.Text = ""
         maincad.Label簡１小屋長重量.Text = ""
-        maincad.Text簡１小屋地積載.Text = mwt()
+        maincad.Text簡１小屋地積載.Text = ml.mwt()
         maincad.Text簡１小屋地荷重計.Text = ""
         maincad.Label簡１小屋地重量.Text = ""
 
@@ -688,7 +688,7 @@ Partial Module mh
         maincad.Text簡２壁開荷重.Text = ""
         ' On the second-storey wall page only the interior wall unit gets a default. The exterior
         ' wall unit and the totals start blank.
-        maincad.Text簡２壁内壁単位.Text = mwu()
+        maincad.Text簡２壁内壁単位.Text = ml.mwu()
         maincad.Text簡２壁外壁単位.Text = ""
 
         ' Text簡１小屋荷重2 also takes mwr(), the same as the two attic load boxes above.
@@ -705,12 +705,12 @@ Partial Module mh
         maincad.Text簡２床地荷重計.Text = ""
         maincad.Label簡２床地重量.Text = ""
         ' Simplified balcony defaults reuse mws() and mwt(), the same as the attic and floor rows.
-        maincad.Text簡２バ荷重.Text = mwv()
+        maincad.Text簡２バ荷重.Text = ml.mwv()
         maincad.Text簡２バ長積載.Text = mws()
         maincad.Text簡２バ長積荷重計.Text = ""
         maincad.Label簡２バ長重量.Text = ""
         maincad.Text簡２バ面積.Text = ""
-        maincad.Text簡２バ地積載.Text = mwt()
+        maincad.Text簡２バ地積載.Text = ml.mwt()
         maincad.Text簡２バ地積荷重計.Text = ""
         maincad.Label簡２バ地重量.Text = ""
 
@@ -720,15 +720,15 @@ Partial Module mh
         maincad.Label簡１壁重量.Text = ""
         maincad.Text簡１壁床面積.Text = ""
         maincad.Text簡１壁開荷重.Text = ""
-        maincad.Text簡１壁内壁単位.Text = mwu()
+        maincad.Text簡１壁内壁単位.Text = ml.mwu()
         maincad.Text簡１壁外壁単位.Text = ""
         ' Only the first storey gets a default floor load here.
-        maincad.Text簡１床荷重.Text = mww()
+        maincad.Text簡１床荷重.Text = ml.mww()
         maincad.Text簡１床長積載.Text = mws()
         maincad.Text簡１床長荷重計.Text = ""
         maincad.Label簡１床長重量.Text = ""
         maincad.Text簡１床面積.Text = ""
-        maincad.Text簡１床地積載.Text = mwt()
+        maincad.Text簡１床地積載.Text = ml.mwt()
         maincad.Text簡１床地荷重計.Text = ""
         maincad.Label簡１床地重量.Text = ""
 
