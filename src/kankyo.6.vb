@@ -514,7 +514,7 @@ Partial Public Class kankyo
           And Text仕様２金符7.Text = "" And Text仕様２金符8.Text = "" And Text仕様２金符9.Text = "" _
           And Text仕様２金符10.Text = "" And Text仕様２金符11.Text = "" Then
         Radio仕様１.Checked = True
-        MessageBox.Show(Ιΰ, ғ, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        MessageBox.Show(ml.Ιΰ, ғ, MessageBoxButtons.OK, MessageBoxIcon.Information)
       End If
     End If
 
@@ -759,9 +759,9 @@ Partial Public Class kankyo
     End If
 
     If NiigataHekiryoChk = 0 Then
-      maincad.ToolTip1.SetToolTip(maincad.Radio非常重い屋根建物, Ια)
+      maincad.ToolTip1.SetToolTip(maincad.Radio非常重い屋根建物, ml.Ια)
     Else
-      maincad.ToolTip1.SetToolTip(maincad.Radio非常重い屋根建物, Ιβ)
+      maincad.ToolTip1.SetToolTip(maincad.Radio非常重い屋根建物, ml.Ιβ)
     End If
 
     ' When this option is off, the menu item is both unchecked and disabled, so it cannot be
@@ -1352,7 +1352,7 @@ Partial Public Class kankyo
     ' Dir returns an empty string when the file does not exist, so there is nothing to delete in
     ' that case.
     FolderC = "" : Dname = ""
-    Dname = KihonFolder & Ιγ()
+    Dname = KihonFolder & ml.Ιγ()
 
     FolderC = Dir(Dname, vbNormal)
 

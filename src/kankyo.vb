@@ -182,12 +182,12 @@ Partial Public Class kankyo
     ''' types stored here are boxed, and under Option Strict On they need an explicit conversion
     ''' such as CInt or CStr when read back.
     ''' </summary>
-    Private savedValue1, savedValue2, savedValue3, savedValue4 As Object
+    Private savedValue1, ctq, ctr, cts As Object
     ''' <summary>
     ''' Boolean fields start as False. Every flag here therefore reads False until code sets it.
     ''' </summary>
-    Private flagA As Boolean
-    Private flagB As Boolean
+    Private ctt As Boolean
+    Private ctu As Boolean
     ''' <summary>
     ''' An array declared with empty parentheses is Nothing until it is assigned or ReDim'd. Length,
     ''' UBound or For Each on it before then throws.
@@ -200,7 +200,7 @@ Partial Public Class kankyo
     ''' last dimension. For example, (3, 5) can become (3, 9) but not (4, 5).
     ''' </summary>
     Private valueTable(,) As Object
-    Private flagC As Boolean
+    Private ctz As Boolean
     Private flagD As Boolean
     Private flagE As Boolean
     ''' <summary>
