@@ -176,7 +176,7 @@ Partial Public Class kankyo
             Case 5 : Radio準６５.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         End Select
     End Sub
-    Private Sub Radio伏図３_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Radio伏図３_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Radio準７２.CheckedChanged, Radio準７１.CheckedChanged
         Radio準７１.BackColor = System.Drawing.Color.FromKnownColor(KnownColor.Control)
         Radio準７２.BackColor = System.Drawing.Color.FromKnownColor(KnownColor.Control)
         Select Case sender.Tag
@@ -184,7 +184,7 @@ Partial Public Class kankyo
             Case 2 : Radio準７２.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         End Select
     End Sub
-    Private Sub Radio伏図４_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Radio伏図４_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Radio準７５.CheckedChanged, Radio準７４.CheckedChanged, Radio準７３.CheckedChanged
         Radio準７３.BackColor = System.Drawing.Color.FromKnownColor(KnownColor.Control)
         Radio準７４.BackColor = System.Drawing.Color.FromKnownColor(KnownColor.Control)
         Radio準７５.BackColor = System.Drawing.Color.FromKnownColor(KnownColor.Control)
@@ -331,7 +331,7 @@ ErrorHandler:
     ''' This is the reverse rule: clearing the N-value option also clears the eccentricity and
     ''' sufficiency options that depend on it.
     ''' </summary>
-    Private Sub Check特殊壁Ｎ値計算_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Check特殊壁Ｎ値計算_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Check特殊壁Ｎ値計算.CheckedChanged
         If Check特殊壁Ｎ値計算.Checked = False Then
             If Check特殊壁偏心率計算.Checked = True Or Check特殊壁充足率計算.Checked = True Then
                 MessageBox.Show(ml.個, ml.桜, MessageBoxButtons.OK, MessageBoxIcon.Information)

@@ -12,7 +12,7 @@ Partial Public Class kankyo
     ''' Marks the box with the same highlight colour the radio buttons use, and restores the Control
     ''' colour when it is unchecked.
     ''' </summary>
-    Private Sub Check視認性向上_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Check視認性向上_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check視認性向上.CheckedChanged
         If Check視認性向上.Checked = True Then
             Check視認性向上.BackColor = Color.FromArgb(192, 255, 255)
         Else
@@ -267,7 +267,7 @@ Partial Public Class kankyo
         End Select
     End Sub
 
-    Private Sub Radio文字3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Radio文字3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio文字3.CheckedChanged, Radio文字4.CheckedChanged, Radio文字5.CheckedChanged, Radio文字6.CheckedChanged
         Radio文字3.BackColor = Color.FromKnownColor(KnownColor.Control)
         Radio文字4.BackColor = Color.FromKnownColor(KnownColor.Control)
         Radio文字5.BackColor = Color.FromKnownColor(KnownColor.Control)
