@@ -2,6 +2,15 @@ Imports KabeChk6
 Namespace Global.ma
 Partial Module mh
     ''' <summary>
+    ''' The brace correction (column 7 of KenkokuSetugo1 and KenkokuSetugo2) used when NSUJIKAICHK
+    ''' is set. The project holds no separate table for that setting, so the joints get the same
+    ''' correction as SetugoKeisanAllahosei2 gives them.
+    ''' </summary>
+    Public Sub SetugoKeisanAllahosei1()
+        SetugoKeisanAllahosei2()
+    End Sub
+
+    ''' <summary>
     ''' Sets column 7 of KenkokuSetugo2, the seam adjustment, for every joint from 1 to
     ''' KenkokuSetugoCount. The value is chosen from the kind codes in columns 3 and 5 and the
     ''' dimensions in columns 27 and 28. Column 27 is always read together with the column-3 kind,

@@ -2,6 +2,210 @@ Imports KabeChk6
 Namespace Global.ma
 Partial Module mh
     ''' <summary>
+    ''' Fills the floor tables YukaBairituKeisan1X/1Y (storey 1) and 2X/2Y (storey 2, only when
+    ''' Kaidate is not 0) from the wall-line tables that TairyokukabeSantei leaves, so it must run
+    ''' after it. One row per wall line whose class (TairyokuKabeSen column 9) is 1 or 2, at most 21
+    ''' rows; the counts go to YukaBairituCount1X/1Y/2X/2Y. Columns: 0 line id, 1 coordinate, 3
+    ''' distance to the next wall line (column 10), 4 area of the floor sections (type 14) between
+    ''' the two lines, 5 number of horizontal braces (type 12) between them, 6 area per brace, 7 and
+    ''' 8 the specification number and multiplier from HiutiSantei, 16 and 20 the floor
+    ''' compositions that YukaHaniSantei finds on the section's edges, and 27 the composition
+    ''' multiplier weighted by width plus the brace multiplier.
+    ''' </summary>
+    Public Sub YukaBairituSantei()
+        YukaBairituCount1X = YukaBairituSanteiSen(1, 1, TairyokuKabeSen1X, KabeSenCount1X, YukaBairituKeisan1X)
+        YukaBairituCount1Y = YukaBairituSanteiSen(1, 2, TairyokuKabeSen1Y, KabeSenCount1Y, YukaBairituKeisan1Y)
+        YukaBairituCount2X = 0
+        YukaBairituCount2Y = 0
+        YukaBairituSanteiClear(YukaBairituKeisan2X)
+        YukaBairituSanteiClear(YukaBairituKeisan2Y)
+        If Kaidate = 0 Then Exit Sub
+        YukaBairituCount2X = YukaBairituSanteiSen(2, 1, TairyokuKabeSen2X, KabeSenCount2X, YukaBairituKeisan2X)
+        YukaBairituCount2Y = YukaBairituSanteiSen(2, 2, TairyokuKabeSen2Y, KabeSenCount2Y, YukaBairituKeisan2Y)
+    End Sub
+
+    Private Sub YukaBairituSanteiClear(ByVal Keisan(,) As Object)
+        Dim i, n As Integer
+        For i = 0 To 20
+            For n = 0 To 33
+                Keisan(i, n) = 0
+            Next
+            Keisan(i, 16) = ""
+            Keisan(i, 20) = ""
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' One storey (Kai, as in CadData column 8) and one direction: Hoko 1 for the X lines, whose
+    ''' coordinate is a Y value, and 2 for the Y lines, whose coordinate is an X value. Floor
+    ''' sections of kind Hoko (CadData column 6) are taken. Returns the number of rows filled.
+    ''' </summary>
+    Private Function YukaBairituSanteiSen(ByVal Kai As Integer, ByVal Hoko As Integer, ByVal Sen(,) As Object, ByVal SenCount As Object, ByVal Keisan(,) As Object) As Integer
+        Dim i, k, n, r, Honsu, Saitai, First As Integer
+        Dim c1, c2, Lo, Hi, SecLo, SecHi, P1, P2, Q1, Q2, Menseki, W0, W1, Gosei As Double
+        Dim Found, SecFound As Boolean
+        ' The columns across the lines are 2 and 4 (Y) for X lines and 1 and 3 (X) for Y lines;
+        ' the columns along the lines are the other pair.
+        Dim cA, cB, aA, aB As Integer
+        If Hoko = 1 Then
+            cA = 2 : cB = 4 : aA = 1 : aB = 3
+        Else
+            cA = 1 : cB = 3 : aA = 2 : aB = 4
+        End If
+
+        YukaBairituSanteiClear(Keisan)
+        SanteiKai = Kai
+        r = 0
+        For i = 0 To SenCount - 1
+            If Sen(i, 9) = 1 Or Sen(i, 9) = 2 Then
+                If r > 20 Then Exit For
+                Keisan(r, 0) = Sen(i, 0)
+                Keisan(r, 1) = Sen(i, 1)
+                Keisan(r, 3) = Sen(i, 10)
+
+                ' The partner is the wall line of class 1 or 2 at the column-10 distance that
+                ' TairyokukabeSantei found. A line with no partner (0) keeps only its id, its
+                ' coordinate and the distance.
+                Found = False
+                If Val(Sen(i, 10)) > 0 Then
+                    For k = 0 To SenCount - 1
+                        If k <> i And (Sen(k, 9) = 1 Or Sen(k, 9) = 2) Then
+                            If Math.Abs(Math.Abs(Sen(i, 1) - Sen(k, 1)) / 1000 - Sen(i, 10)) < 0.0005 Then
+                                c2 = Sen(k, 1)
+                                Found = True
+                                Exit For
+                            End If
+                        End If
+                    Next
+                End If
+
+                If Found Then
+                    c1 = Sen(i, 1)
+                    If c1 < c2 Then
+                        Lo = c1 : Hi = c2
+                    Else
+                        Lo = c2 : Hi = c1
+                    End If
+
+                    ' Floor sections lying between the two lines: their areas (column 10 of their
+                    ' first edge) are added up, and their edges parallel to the lines give the two
+                    ' flanges, P at the lower coordinate and Q at the upper, over the full extent.
+                    Menseki = 0
+                    SecFound = False
+                    P1 = 0 : P2 = 0 : Q1 = 0 : Q2 = 0
+                    For n = 1 To YukaKukakuCount
+                        First = 0
+                        SecLo = 0 : SecHi = 0
+                        For k = 1 To LineCount
+                            If CadData(k, 0) = 14 And CadData(k, 8) = Kai And CadData(k, 6) = Hoko And CadData(k, 9) = n Then
+                                If First = 0 Then
+                                    First = k
+                                    SecLo = Math.Min(CadData(k, cA), CadData(k, cB))
+                                    SecHi = Math.Max(CadData(k, cA), CadData(k, cB))
+                                Else
+                                    SecLo = Math.Min(SecLo, Math.Min(CadData(k, cA), CadData(k, cB)))
+                                    SecHi = Math.Max(SecHi, Math.Max(CadData(k, cA), CadData(k, cB)))
+                                End If
+                            End If
+                        Next
+                        If First > 0 AndAlso SecLo >= Lo - SakuzuGosa AndAlso SecHi <= Hi + SakuzuGosa Then
+                            Menseki = Menseki + Val(CadData(First, 10))
+                            For k = 1 To LineCount
+                                If CadData(k, 0) = 14 And CadData(k, 8) = Kai And CadData(k, 6) = Hoko And CadData(k, 9) = n And CadData(k, cA) = CadData(k, cB) Then
+                                    If Not SecFound Then
+                                        P1 = CadData(k, cA) : Q1 = CadData(k, cA)
+                                        P2 = Math.Min(CadData(k, aA), CadData(k, aB))
+                                        Q2 = Math.Max(CadData(k, aA), CadData(k, aB))
+                                        SecFound = True
+                                    Else
+                                        If CadData(k, cA) < P1 Then P1 = CadData(k, cA)
+                                        If CadData(k, cA) > Q1 Then Q1 = CadData(k, cA)
+                                        P2 = Math.Min(P2, Math.Min(CadData(k, aA), CadData(k, aB)))
+                                        Q2 = Math.Max(Q2, Math.Max(CadData(k, aA), CadData(k, aB)))
+                                    End If
+                                End If
+                            Next
+                        End If
+                    Next
+                    Keisan(r, 4) = Menseki
+
+                    ' Horizontal braces of this storey with both ends between the lines. The kind
+                    ' that decides the specification is raised as zokuseihensyu does it: 0 or 3,
+                    ' then 1 or 4, then 2, then 5.
+                    Honsu = 0
+                    Saitai = 0
+                    For k = 1 To LineCount
+                        If CadData(k, 0) = 12 And CadData(k, 8) = Kai Then
+                            If Lo <= CadData(k, cA) And Lo <= CadData(k, cB) And Hi >= CadData(k, cA) And Hi >= CadData(k, cB) Then
+                                Honsu = Honsu + 1
+                                If Honsu = 1 Then
+                                    Saitai = CadData(k, 9)
+                                ElseIf Saitai = 0 Or Saitai = 3 Then
+                                    If CadData(k, 9) = 1 Or CadData(k, 9) = 2 Or CadData(k, 9) = 4 Or CadData(k, 9) = 5 Then Saitai = CadData(k, 9)
+                                ElseIf Saitai = 1 Or Saitai = 4 Then
+                                    If CadData(k, 9) = 2 Or CadData(k, 9) = 5 Then Saitai = CadData(k, 9)
+                                ElseIf Saitai = 2 Then
+                                    If CadData(k, 9) = 5 Then Saitai = CadData(k, 9)
+                                End If
+                            End If
+                        End If
+                    Next
+                    Keisan(r, 5) = Honsu
+                    HiutiYukaBairitu = 0
+                    If Honsu > 0 Then
+                        ' Area per brace to one decimal, rounded as HiutiMensekiChk says (1 cuts,
+                        ' 2 adds 0.51, otherwise 0.91), the same way zokuseihensyu shows it.
+                        If HiutiMensekiChk = 1 Then
+                            HiutiMenseki = Fix(Menseki * 10 / Honsu) / 10
+                        ElseIf HiutiMensekiChk = 2 Then
+                            HiutiMenseki = Fix(Menseki * 10 / Honsu + 0.51) / 10
+                        Else
+                            HiutiMenseki = Fix(Menseki * 10 / Honsu + 0.91) / 10
+                        End If
+                        HiutiBangoIN = Saitai
+                        HiutiSantei()
+                        Keisan(r, 6) = HiutiMenseki
+                        Keisan(r, 7) = HiutiBangoOUT
+                        Keisan(r, 8) = HiutiYukaBairitu
+                    End If
+
+                    ' Floor compositions on the two flanges; YukaHaniSantei keeps the weaker one.
+                    If SecFound AndAlso P1 <> Q1 Then
+                        For k = 0 To 3
+                            YukaBango(k) = 0
+                            YukaGoseiBairitu(k) = 0
+                        Next
+                        If Hoko = 1 Then
+                            XWidth3(0) = P2 : XWidth3(1) = Q2 : YWidth3(0) = P1 : YWidth3(1) = P1
+                            XWidth3(2) = P2 : XWidth3(3) = Q2 : YWidth3(2) = Q1 : YWidth3(3) = Q1
+                        Else
+                            YWidth3(0) = P2 : YWidth3(1) = Q2 : XWidth3(0) = P1 : XWidth3(1) = P1
+                            YWidth3(2) = P2 : YWidth3(3) = Q2 : XWidth3(2) = Q1 : XWidth3(3) = Q1
+                        End If
+                        YukaHaniSantei()
+                        If YukaBango(0) > 0 Then Keisan(r, 16) = CStr(YukaBango(0))
+                        If YukaBango(1) > 0 Then Keisan(r, 20) = CStr(YukaBango(1))
+                        If Hoko = 1 Then
+                            W0 = Math.Abs(XWidth1(0) - XWidth1(1))
+                            W1 = Math.Abs(XWidth1(2) - XWidth1(3))
+                        Else
+                            W0 = Math.Abs(YWidth1(0) - YWidth1(1))
+                            W1 = Math.Abs(YWidth1(2) - YWidth1(3))
+                        End If
+                        Gosei = 0
+                        If W0 + W1 > 0 Then
+                            Gosei = (YukaGoseiBairitu(0) * W0 + YukaGoseiBairitu(1) * W1) / (W0 + W1)
+                        End If
+                        Keisan(r, 27) = Fix((Gosei + HiutiYukaBairitu) * 100 + 0.5) / 100
+                    End If
+                End If
+                r = r + 1
+            End If
+        Next
+        Return r
+    End Function
+
+    ''' <summary>
     ''' Fills YukaBairituHojo1 for the upper storey (CadData(i, 8) = 1) and YukaBairituHojo2 for the
     ''' lower storey (CadData(i, 8) = 2), using rows 1 to 20 of each. The row counts go to
     ''' YukaBaiHojoCount1 and YukaBaiHojoCount2. Each row comes from one type-14 entry whose field
