@@ -5858,8 +5858,7 @@ Partial Public Class kankyo
         '
         'kankyo
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.ClientSize = New System.Drawing.Size(572, 411)
         Me.Controls.Add(Me.TabControl1)
         Me.Controls.Add(Me.GroupBox75)

@@ -64,12 +64,13 @@ Partial Module mh
                 Keisan(r, 3) = Sen(i, 10)
 
                 ' The partner is the wall line of class 1 or 2 at the column-10 distance that
-                ' TairyokukabeSantei found. A line with no partner (0) keeps only its id, its
+                ' TairyokukabeSantei found, below this one for X lines and above it for Y lines,
+                ' the way it searched. A line with no partner (0) keeps only its id, its
                 ' coordinate and the distance.
                 Found = False
                 If Val(Sen(i, 10)) > 0 Then
                     For k = 0 To SenCount - 1
-                        If k <> i And (Sen(k, 9) = 1 Or Sen(k, 9) = 2) Then
+                        If (Sen(k, 9) = 1 Or Sen(k, 9) = 2) And ((Hoko = 1 And Sen(k, 1) < Sen(i, 1)) Or (Hoko = 2 And Sen(k, 1) > Sen(i, 1))) Then
                             If Math.Abs(Math.Abs(Sen(i, 1) - Sen(k, 1)) / 1000 - Sen(i, 10)) < 0.0005 Then
                                 c2 = Sen(k, 1)
                                 Found = True
