@@ -4045,6 +4045,7 @@ Partial Public Class kankyo
         Me.Radio仕様１Ｎ065.Location = New System.Drawing.Point(6, 16)
         Me.Radio仕様１Ｎ065.Name = "Radio仕様１Ｎ065"
         Me.Radio仕様１Ｎ065.Size = New System.Drawing.Size(97, 18)
+        Me.Radio仕様１Ｎ065.Tag = "1"
         Me.Radio仕様１Ｎ065.Text = "仕様１Ｎ065"
         Me.Radio仕様１Ｎ065.UseVisualStyleBackColor = True
         '
@@ -4152,6 +4153,7 @@ Partial Public Class kankyo
         Me.Radio仕様１.Location = New System.Drawing.Point(75, 16)
         Me.Radio仕様１.Name = "Radio仕様１"
         Me.Radio仕様１.Size = New System.Drawing.Size(63, 18)
+        Me.Radio仕様１.Tag = "1"
         Me.Radio仕様１.Text = "仕様１"
         Me.Radio仕様１.UseVisualStyleBackColor = True
         '
