@@ -1352,7 +1352,7 @@ Partial Public Class kankyo
     ' Dir returns an empty string when the file does not exist, so there is nothing to delete in
     ' that case.
     FolderC = "" : Dname = ""
-    Dname = KihonFolder & ml.Ιγ()
+    Dname = KihonFolder & ml.µЭ()
 
     FolderC = Dir(Dname, vbNormal)
 
