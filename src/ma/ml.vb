@@ -1649,6 +1649,9 @@ Namespace Global.ma
         Public Function luy() As String
             Return String.Empty
         End Function
+        Public Function luz() As String
+            Return String.Empty
+        End Function
         Public Function lva() As String
             Return String.Empty
         End Function
@@ -3551,6 +3554,30 @@ Namespace Global.ma
         Public Function muz() As String
             Return String.Empty
         End Function
+        Public Function mva() As String
+            Return String.Empty
+        End Function
+        Public Function mvb() As String
+            Return String.Empty
+        End Function
+        Public Function mvc() As String
+            Return String.Empty
+        End Function
+        Public Function mvd() As String
+            Return String.Empty
+        End Function
+        Public Function mve() As String
+            Return String.Empty
+        End Function
+        Public Function mvf() As String
+            Return String.Empty
+        End Function
+        Public Function mvg() As String
+            Return String.Empty
+        End Function
+        Public Function mvh() As String
+            Return String.Empty
+        End Function
         Public Function mvi() As String
             Return String.Empty
         End Function
@@ -3602,19 +3629,73 @@ Namespace Global.ma
         Public Function mwe() As String
             Return String.Empty
         End Function
+        Public Function mwq() As String
+            Return String.Empty
+        End Function
         Public Function mwr() As String
             Return String.Empty
         End Function
         Public Function mws() As String
             Return String.Empty
         End Function
+        Public Function mwt() As String
+            Return String.Empty
+        End Function
+        Public Function mwu() As String
+            Return String.Empty
+        End Function
+        Public Function mwv() As String
+            Return String.Empty
+        End Function
+        Public Function mww() As String
+            Return String.Empty
+        End Function
         Public Function mwx() As String
+            Return String.Empty
+        End Function
+        Public Function mwy() As String
+            Return String.Empty
+        End Function
+        Public Function mwz() As String
+            Return String.Empty
+        End Function
+        Public Function mxa() As String
             Return String.Empty
         End Function
         Public Function mxb() As String
             Return String.Empty
         End Function
         Public Function mxc() As String
+            Return String.Empty
+        End Function
+        Public Function mxd() As String
+            Return String.Empty
+        End Function
+        Public Function mxe() As String
+            Return String.Empty
+        End Function
+        Public Function mxf() As String
+            Return String.Empty
+        End Function
+        Public Function mxg() As String
+            Return String.Empty
+        End Function
+        Public Function mxh() As String
+            Return String.Empty
+        End Function
+        Public Function mxi() As String
+            Return String.Empty
+        End Function
+        Public Function mxj() As String
+            Return String.Empty
+        End Function
+        Public Function mxk() As String
+            Return String.Empty
+        End Function
+        Public Function mxl() As String
+            Return String.Empty
+        End Function
+        Public Function mxm() As String
             Return String.Empty
         End Function
         Public Function mxn() As String
@@ -3624,6 +3705,42 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function mxp() As String
+            Return String.Empty
+        End Function
+        Public Function mxq() As String
+            Return String.Empty
+        End Function
+        Public Function mxr() As String
+            Return String.Empty
+        End Function
+        Public Function mxs() As String
+            Return String.Empty
+        End Function
+        Public Function mxt() As String
+            Return String.Empty
+        End Function
+        Public Function mxu() As String
+            Return String.Empty
+        End Function
+        Public Function mxv() As String
+            Return String.Empty
+        End Function
+        Public Function mxw() As String
+            Return String.Empty
+        End Function
+        Public Function mxx() As String
+            Return String.Empty
+        End Function
+        Public Function mxy() As String
+            Return String.Empty
+        End Function
+        Public Function mxz() As String
+            Return String.Empty
+        End Function
+        Public Function mya() As String
+            Return String.Empty
+        End Function
+        Public Function myb() As String
             Return String.Empty
         End Function
         Public Function myc() As String
@@ -5100,6 +5217,9 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function num() As String
+            Return String.Empty
+        End Function
+        Public Function number1() As String
             Return String.Empty
         End Function
         Public Function nun() As String
@@ -9395,7 +9515,7 @@ Namespace Global.ma
         Public Function µь() As String
             Return String.Empty
         End Function
-        Public Function µэ() As String
+        Public Function µЭ() As String
             Return String.Empty
         End Function
         Public Function µю() As String
@@ -9744,6 +9864,15 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function Ιί() As String
+            Return String.Empty
+        End Function
+        Public Function Ιΰ() As String
+            Return String.Empty
+        End Function
+        Public Function Ια() As String
+            Return String.Empty
+        End Function
+        Public Function Ιβ() As String
             Return String.Empty
         End Function
         Public Function Ιδ() As String
@@ -12026,6 +12155,15 @@ Namespace Global.ma
         Public Function ヘルプLoadTitle() As String
             Return String.Empty
         End Function
+        Public Function レ() As String
+            Return String.Empty
+        End Function
+        Public Function レ狂() As String
+            Return String.Empty
+        End Function
+        Public Function レ獣() As String
+            Return String.Empty
+        End Function
         Public Function 一段目下がり() As String
             Return String.Empty
         End Function
@@ -12080,6 +12218,9 @@ Namespace Global.ma
         Public Function 二点鎖線() As String
             Return String.Empty
         End Function
+        Public Function 個() As String
+            Return String.Empty
+        End Function
         Public Function 倍率50000下余白() As String
             Return String.Empty
         End Function
@@ -12099,6 +12240,9 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function 図番号見出し() As String
+            Return String.Empty
+        End Function
+        Public Function 壁() As String
             Return String.Empty
         End Function
         Public Function 壁倍率文字() As String
@@ -12155,10 +12299,19 @@ Namespace Global.ma
         Public Function 建物重量ﾌｫｰﾑ3_3() As String
             Return String.Empty
         End Function
+        Public Function 建築面積計算書面積表示() As String
+            Return String.Empty
+        End Function
+        Public Function 戸() As String
+            Return String.Empty
+        End Function
         Public Function 手摺壁天端高さH1と水平建物h0と水平建物h1は環境設定されます() As String
             Return String.Empty
         End Function
         Public Function 改行() As String
+            Return String.Empty
+        End Function
+        Public Function 桜() As String
             Return String.Empty
         End Function
         Public Function 梁() As String
@@ -12182,7 +12335,28 @@ Namespace Global.ma
         Public Function 点線() As String
             Return String.Empty
         End Function
+        Public Function 熊猫() As String
+            Return String.Empty
+        End Function
+        Public Function 熊馬犬() As String
+            Return String.Empty
+        End Function
         Public Function 版表示見出し() As String
+            Return String.Empty
+        End Function
+        Public Function 犬() As String
+            Return String.Empty
+        End Function
+        Public Function 猫羊牛() As String
+            Return String.Empty
+        End Function
+        Public Function 猫羊犬() As String
+            Return String.Empty
+        End Function
+        Public Function 猫豚熊() As String
+            Return String.Empty
+        End Function
+        Public Function 猫豚馬() As String
             Return String.Empty
         End Function
         Public Function 甲() As String
@@ -12207,6 +12381,9 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function 総壁開口面積印刷() As String
+            Return String.Empty
+        End Function
+        Public Function 耐力壁倍率() As String
             Return String.Empty
         End Function
         Public Function 行幅付寸と誤差の数値形式() As String
@@ -12240,6 +12417,9 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function 警告_処理続行() As String
+            Return String.Empty
+        End Function
+        Public Function 軟弱地盤低減係数() As String
             Return String.Empty
         End Function
         Public Function 透かしフォント名() As String
@@ -12290,6 +12470,9 @@ Namespace Global.ma
         Public Function 開口寸法印刷() As String
             Return String.Empty
         End Function
+        Public Function 開口率計算() As String
+            Return String.Empty
+        End Function
         Public Function 開口面積一覧() As String
             Return String.Empty
         End Function
@@ -12297,6 +12480,9 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function 雨() As String
+            Return String.Empty
+        End Function
+        Public Function 面積配置() As String
             Return String.Empty
         End Function
         Public Function 頁番号末尾() As String
@@ -12312,6 +12498,33 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function 項目7見出し() As String
+            Return String.Empty
+        End Function
+        Public Function 馬鹿牛() As String
+            Return String.Empty
+        End Function
+        Public Function 馬鹿犬() As String
+            Return String.Empty
+        End Function
+        Public Function 馬鹿猫() As String
+            Return String.Empty
+        End Function
+        Public Function 馬鹿馬() As String
+            Return String.Empty
+        End Function
+        Public Function 鳥龍牛() As String
+            Return String.Empty
+        End Function
+        Public Function 鳥龍犬() As String
+            Return String.Empty
+        End Function
+        Public Function 鳥龍馬() As String
+            Return String.Empty
+        End Function
+        Public Function 鳥龍鳥() As String
+            Return String.Empty
+        End Function
+        Public Function Ｒｔ() As String
             Return String.Empty
         End Function
         Public Function ｘ() As String
