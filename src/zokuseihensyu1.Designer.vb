@@ -689,7 +689,7 @@ Partial Class zokuseihensyu1
         Me.Controls.Add(Me.Group移動量)
         Me.Controls.Add(Me.Group基準点)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
-        Me.Icon = CType(resources.GetObject(Global.KabeChk6.My.Resources.Form各パーツ84), System.Drawing.Icon)
+        Me.Icon = CType(resources.GetObject(ma.ml.П()), System.Drawing.Icon)
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = Global.KabeChk6.My.Resources.Form各パーツ85
