@@ -13,19 +13,19 @@ Partial Public Class maincad
             If Kaidate = 0 Then
                 st1 = Mid(Label性能表示元重量１階.Text, 2, 2)
                 If st1 <> Label地震１階.Text Then
-                    MessageBox.Show(attent9, "注意", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                    MessageBox.Show(ml.attent9, "注意", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 End If
             ElseIf Kaidate = 1 Then
                 st1 = Mid(Label性能表示元重量１階.Text, 2, 2)
                 st2 = Mid(Label性能表示元重量２階.Text, 2, 2)
                 If Not (st1 = Label地震１階.Text And st2 = Label地震２階.Text) Then
-                    MessageBox.Show(attent9, "注意", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                    MessageBox.Show(ml.attent9, "注意", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 End If
             End If
         End If
 
-        If Val(Text地震地域係数.Text) < 1 Then Text地震地域係数.Text = attent17
-        If Val(Textばらつき.Text) < 1 Then Textばらつき.Text = attent17
+        If Val(Text地震地域係数.Text) < 1 Then Text地震地域係数.Text = ml.attent17
+        If Val(Textばらつき.Text) < 1 Then Textばらつき.Text = ml.attent17
         '入力済の構面断面情報の単位グリッド間隔を修正
         tfs()
 
@@ -34,9 +34,9 @@ Partial Public Class maincad
         GRID = Fix(Val(Text単位グリッド.Text) * 10) / 10
         GaiyoSetteiCHK = False
         If FormNameChk = False Then
-            Text = CadMainTitle & Komoku(0)
+            Text = ml.CadMainTitle & Komoku(0)
         Else
-            Text = CadMainTitle + FileName
+            Text = ml.CadMainTitle + FileName
         End If
         '=============================コントロール・配列変数への転送=============================================
         JisinRyoku(1) = Val(Label地震１階.Text)
@@ -97,8 +97,8 @@ Partial Public Class maincad
             Textばらつき.Enabled = True
             GroupBox10.ForeColor = System.Drawing.Color.Black
         End If
-        Text地震地域係数.Text = Format(JisinTiikiKeisu, kfa)
-        Textばらつき.Text = Format(TaisinSeinoBaratuki, kfa)
+        Text地震地域係数.Text = Format(JisinTiikiKeisu, ml.kfa)
+        Textばらつき.Text = Format(TaisinSeinoBaratuki, ml.kfa)
         '--------------------------------
         '壁倍率
 
@@ -373,11 +373,11 @@ Partial Public Class maincad
         End If
         ' Normalised ratings are written back only when positive, so a zero or blank entry keeps
         ' its text.
-        If Val(TokuYukaSiyo(0, 1)) > 0 Then Text床倍率1.Text = Format(Val(TokuYukaSiyo(0, 1)), kfa)
-        If Val(TokuYukaSiyo(1, 1)) > 0 Then Text床倍率2.Text = Format(Val(TokuYukaSiyo(1, 1)), kfa)
-        If Val(TokuYukaSiyo(2, 1)) > 0 Then Text床倍率3.Text = Format(Val(TokuYukaSiyo(2, 1)), kfa)
-        If Val(TokuYukaSiyo(3, 1)) > 0 Then Text床倍率4.Text = Format(Val(TokuYukaSiyo(3, 1)), kfa)
-        If Val(TokuYukaSiyo(4, 1)) > 0 Then Text床倍率5.Text = Format(Val(TokuYukaSiyo(4, 1)), kfa)
+        If Val(TokuYukaSiyo(0, 1)) > 0 Then Text床倍率1.Text = Format(Val(TokuYukaSiyo(0, 1)), ml.kfa)
+        If Val(TokuYukaSiyo(1, 1)) > 0 Then Text床倍率2.Text = Format(Val(TokuYukaSiyo(1, 1)), ml.kfa)
+        If Val(TokuYukaSiyo(2, 1)) > 0 Then Text床倍率3.Text = Format(Val(TokuYukaSiyo(2, 1)), ml.kfa)
+        If Val(TokuYukaSiyo(3, 1)) > 0 Then Text床倍率4.Text = Format(Val(TokuYukaSiyo(3, 1)), ml.kfa)
+        If Val(TokuYukaSiyo(4, 1)) > 0 Then Text床倍率5.Text = Format(Val(TokuYukaSiyo(4, 1)), ml.kfa)
         Dim ckc As Integer = 0
         ' Type 13 lines with a column 10 code of 22 or more use row (code − 22), so codes 22 to 26
         ' map to rows 0 to 4. A row with no name or a zero rating sends the line back to code 21
@@ -394,7 +394,7 @@ Partial Public Class maincad
             End If
         Next
         If ckc = 1 Then
-            MessageBox.Show(attent14, "注意", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            MessageBox.Show(ml.attent14, "注意", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End If
         ' These steps run even after the warnings above, since none of the warnings stops the
         ' calculation.

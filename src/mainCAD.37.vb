@@ -14,17 +14,17 @@ Partial Public Class maincad
             ' element with a zero rate, or a rate with no element. Val gives 0 for empty or
             ' non-numeric text, so "abc" counts as a zero rate.
             If Text壁仕要素１.Text = "" And Val(Text壁仕倍率１.Text) > 0 Or Text壁仕要素１.Text <> "" And Val(Text壁仕倍率１.Text) = 0 Then
-                MessageBox.Show(Msg2000, METHOD_NAME, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show(ml.Msg2000, ml.METHOD_NAME, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub
             End If
             ' Rows 2 and 3 reject only a rate without an element; an element with a zero rate
             ' passes here, unlike row 1.
             If Text壁仕要素２.Text = "" And Val(Text壁仕倍率２.Text) > 0 Then
-                MessageBox.Show(Msg2001, METHOD_NAME, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show(ml.Msg2001, ml.METHOD_NAME, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub
             End If
             If Text壁仕要素３.Text = "" And Val(Text壁仕倍率３.Text) > 0 Then
-                MessageBox.Show(Msg2001, METHOD_NAME, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show(ml.Msg2001, ml.METHOD_NAME, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub
             End If
             ' On success, control falls through to the closing steps below, which hide the panel
@@ -91,9 +91,9 @@ Partial Public Class maincad
             ' The value 1000 is refused before the confirmation is asked, and the panel stays
             ' open.
             If BtnPttＮo = 1000 Then
-                MsgBox(Msg2002, vbExclamation + vbOKOnly, MSG99)
+                MsgBox(ml.Msg2002, vbExclamation + vbOKOnly, ml.MSG99)
                 Exit Sub
-            ElseIf MessageBox.Show(Msg2003, METHOD_NAME, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.No Then
+            ElseIf MessageBox.Show(ml.Msg2003, ml.METHOD_NAME, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.No Then
                 Exit Sub
             End If
             ' Each exit here keeps the panel open and the menus disabled, because the closing
@@ -197,20 +197,20 @@ Partial Public Class maincad
 
     Private Sub Radio壁仕筋なし_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio壁仕筋なし.CheckedChanged, Radio壁仕筋45.CheckedChanged, Radio壁仕筋902.CheckedChanged, Radio壁仕筋452.CheckedChanged, Radio壁仕筋30.CheckedChanged, Radio壁仕筋302.CheckedChanged, Radio壁仕筋90.CheckedChanged
         If Radio壁仕筋なし.Checked Then
-            Label壁仕倍率４.Text = kabeshiyou1
+            Label壁仕倍率４.Text = ml.kabeshiyou1
         ElseIf Radio壁仕筋30.Checked Then
-            Label壁仕倍率４.Text = kabeshiyou2
+            Label壁仕倍率４.Text = ml.kabeshiyou2
         ElseIf Radio壁仕筋302.Checked Then
-            Label壁仕倍率４.Text = kabeshiyou3
+            Label壁仕倍率４.Text = ml.kabeshiyou3
         ElseIf Radio壁仕筋45.Checked Then
-            Label壁仕倍率４.Text = kabeshiyou4
+            Label壁仕倍率４.Text = ml.kabeshiyou4
         ElseIf Radio壁仕筋452.Checked Then
-            Label壁仕倍率４.Text = kabeshiyou5
+            Label壁仕倍率４.Text = ml.kabeshiyou5
         ElseIf Radio壁仕筋90.Checked Then
             ' 90 shows the same rating text as 302.
-            Label壁仕倍率４.Text = kabeshiyou3
+            Label壁仕倍率４.Text = ml.kabeshiyou3
         ElseIf Radio壁仕筋902.Checked Then
-            Label壁仕倍率４.Text = kaabeshiyou
+            Label壁仕倍率４.Text = ml.kaabeshiyou
         End If
     End Sub
 

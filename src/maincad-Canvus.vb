@@ -7,9 +7,13 @@ Imports System.Drawing.Printing
 
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
+    Private 印刷オフセットX As Single
+    Private 印刷オフセットY As Single
+    Private f印刷オフセット As Boolean
 
     '** 簡易ベタ基礎数値の印刷（２０１６．９．２２）
     Sub プリンタ簡易ベタ基礎数値出力(ByVal g As Graphics)
+        Dim 印刷モード As Integer
         Dim hlf As Single
         Dim obg1 As String
         Dim f As Integer

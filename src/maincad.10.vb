@@ -46,25 +46,25 @@ Partial Public Class maincad
 
                 ' Rebuilding s here keeps text from the previous row out of this tooltip. The
                 ' header always ends with 改行(), so the first component starts on its own line.
-                s = わせ定() & Format(Val(KabeYoso(i, 6)), 小数書式()) & 閉じ括弧() & Format(k, 小数書式()) & 改行()
+                s = ml.わせ定() & Format(Val(KabeYoso(i, 6)), ml.小数書式()) & ml.閉じ括弧() & Format(k, ml.小数書式()) & ml.改行()
                 ' Components 0 to 2 each get the わせ大扉() prefix. A line break goes in only when a
                 ' later component is non-empty, so the text never ends with a break. For example,
                 ' with column 0 empty and columns 1 and 2 set, the header is followed by two
                 ' prefixed lines.
                 If KabeYoso(i, 0) <> "" Then
-                    s = s & わせ大扉() & KabeYoso(i, 0)
+                    s = s & ml.わせ大扉() & KabeYoso(i, 0)
                     If KabeYoso(i, 1) <> "" Or KabeYoso(i, 2) <> "" Then
-                        s = s & 改行()
+                        s = s & ml.改行()
                     End If
                 End If
                 If KabeYoso(i, 1) <> "" Then
-                    s = s & わせ大扉() & KabeYoso(i, 1)
+                    s = s & ml.わせ大扉() & KabeYoso(i, 1)
                     If KabeYoso(i, 2) <> "" Then
-                        s = s & 改行()
+                        s = s & ml.改行()
                     End If
                 End If
                 If KabeYoso(i, 2) <> "" Then
-                    s = s & わせ大扉() & KabeYoso(i, 2)
+                    s = s & ml.わせ大扉() & KabeYoso(i, 2)
                 End If
                 ' The index maps to the buttons in letter order, 0 to A through 19 to T. Adding a
                 ' row means adding a button and a case in both Select blocks.

@@ -2,6 +2,10 @@ Imports Microsoft.VisualBasic.PowerPacks
 Imports System.Drawing.Printing
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
+    Private ioi As Boolean
+    Private ine As Boolean
+    Private inr As Integer
+    Private iol As Integer
 
     ''' <summary>
     ''' One handler for every drawing-tool button on this screen. It resets state shared by all

@@ -2,6 +2,10 @@ Imports Microsoft.VisualBasic.PowerPacks
 Imports System.Math
 Partial Public Class maincad
     Inherits Form
+    Private Ymaxa As Single
+    Private Ymina As Single
+    Private RanPointX(1) As Object
+    Private RanPointY(1) As Object
 
     ''' <summary>
     ''' Adds up, for each floor 1 to 3, 0.4 times the triangle area lying outside the middle half of
@@ -9,6 +13,9 @@ Partial Public Class maincad
     ''' hold the Y quarters.
     ''' </summary>
     Private Sub tcj()
+        Dim PointX(3) As Single
+        Dim PointY(3) As Single
+        Dim SenHenkouC2 As Integer
         Dim Han1(5) As Object
         Dim Hanr1(5) As Object
         Dim Hanc1 As Integer

@@ -1,5 +1,12 @@
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
+    Private s1x(4) As Single
+    Private s1y(4) As Single
+    Private Yax As Integer
+    Private Quarter1 As Single
+    Private Quarter3 As Single
+    Private CrossX(1) As Single
+    Private CrossY(1) As Single
 
     ''' <summary>
     ''' Adds the floor area of each part that lies in the outer quarter strips of the building to

@@ -3,6 +3,11 @@ Option Explicit On
 
 Partial Public Class maincad
 	Inherits System.Windows.Forms.Form
+    Private CornerX(4) As Single
+    Private CornerY(4) As Single
+    Private CrossPattern As Integer
+    Private QuarterHigh As Single
+    Private QuarterLow As Single
 
 	''' <summary>
 	''' Adds to JusikuBalMenseki(JD, k) for floors JD 1 to 3: k = 0 and 1 are the low and high X

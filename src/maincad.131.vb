@@ -1,5 +1,9 @@
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
+    Private iih As Integer
+    Private iii As Integer
+    Private iib As Boolean
+    Private iic As Boolean
 
     ''' <summary>
     ''' Measures the spans along the grid line chosen by JikuHyoji with YTori or XTori, for column 8

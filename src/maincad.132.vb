@@ -8,6 +8,7 @@ Imports ma
 
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
+    Private gCad As Graphics
 
     ''' <summary>
     ''' Draws one slanted wall line: red frames around its wall openings, then a heading and a label

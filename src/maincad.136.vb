@@ -8,6 +8,7 @@ Imports Microsoft.VisualBasic.PowerPacks
 
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
+    Private ioa As Graphics
 
     ''' <summary>
     ''' Draws the check sheet onto a new bitmap in ShigutiSubBord. The first table shows

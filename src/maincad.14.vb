@@ -5,6 +5,9 @@ Imports System
 Imports ma
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
+    Private ipa As Integer
+    Private ils As String
+    Private jiPH As Single
 
     ''' <summary>
     ''' One handler serves all nine view buttons. The value read from the sender through the
@@ -204,7 +207,7 @@ Partial Public Class maincad
                 mh.DXF_HyojiChk = False
 
                 '2行追加
-                If ToolStripStatusLabel2.Text = piq() Then
+                If ToolStripStatusLabel2.Text = ml.piq() Then
                     '分割入力中の状態は消さない
                 Else
                     ' Reached only when status label 2 does not hold the piq() text that the
@@ -536,17 +539,17 @@ Partial Public Class maincad
                     If Val(Label地震１階.Text) = 0 Then
                         If mh.KeisanHoho = 11 Then
                             If mh.建物重量選択Chk = True Then
-                                MessageBox.Show(pjb(), ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                                MessageBox.Show(ml.pjb(), ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                             ElseIf mh.建物重量選択Chk = False Then
-                                MessageBox.Show(pjc(), ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                                MessageBox.Show(ml.pjc(), ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                             End If
                         ElseIf mh.KeisanHoho = 12 Then
                             If mh.建物重量選択3Chk = 1 Then
-                                MessageBox.Show(pjd(), ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                                MessageBox.Show(ml.pjd(), ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                             ElseIf mh.建物重量選択3Chk = 2 Then
-                                MessageBox.Show(pje(), ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                                MessageBox.Show(ml.pje(), ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                             ElseIf mh.建物重量選択3Chk = 3 Then
-                                MessageBox.Show(pjf(), ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                                MessageBox.Show(ml.pjf(), ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                             End If
                         End If
                         Exit Sub
@@ -562,9 +565,9 @@ Partial Public Class maincad
                     ' 2800 gets no warning but still runs tkz. With Kaidate 2, neither skip line
                     ' below matches, so tkz always runs.
                     If mh.Kaidate = 0 And Val(Text階高平家.Text) > 3500 Then
-                        MessageBox.Show(pjg(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                        MessageBox.Show(ml.pjg(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                     ElseIf mh.Kaidate = 1 And Val(Text階高１階.Text) > 3500 Or Val(Text階高２階.Text) > 3500 Then
-                        MessageBox.Show(pjg(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                        MessageBox.Show(ml.pjg(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                     End If
                     If (mh.Kaidate = 0 And Val(Text階高平家.Text) <= 3200) Then GoTo 300
                     If (mh.Kaidate = 1 And Val(Text階高１階.Text) <= 3200 And Val(Text階高２階.Text) <= 3200) Then GoTo 300
@@ -625,10 +628,10 @@ Partial Public Class maincad
                     If mh.HozonCHK = True Then
                         mh.Kaisu11 = mh.Kaisu11 + 1
                         If mh.Kaisu11 < 6 Then
-                            MessageBox.Show(pjh() & (5 - mh.Kaisu11) & pji(), ғ(), _
+                            MessageBox.Show(ml.pjh() & (5 - mh.Kaisu11) & ml.pji(), ғ(), _
                             MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                         Else
-                            MessageBox.Show(pjj(), ғ(), _
+                            MessageBox.Show(ml.pjj(), ғ(), _
                             MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                             Exit Sub
                         End If
@@ -674,7 +677,7 @@ Partial Public Class maincad
                     ' The progress bar moves 0, 10, 20, 30, 50, 60, 70, 80 and 100 as the steps
                     ' below complete.
                     ProgressBar進捗.Value = 0
-                    Label進捗.Text = pjk()
+                    Label進捗.Text = ml.pjk()
                     Panel進捗.Visible = True
                     Call tll()
                     ProgressBar進捗.Value = 10
@@ -783,10 +786,10 @@ Partial Public Class maincad
                         ' the results view.
                         mh.Kaisu21 = mh.Kaisu21 + 1
                         If mh.Kaisu21 < 6 Then
-                            MessageBox.Show(pjh() & (5 - mh.Kaisu21) & pji(), ғ(), _
+                            MessageBox.Show(ml.pjh() & (5 - mh.Kaisu21) & ml.pji(), ғ(), _
                             MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                         Else
-                            MessageBox.Show(pjj(), ғ(), _
+                            MessageBox.Show(ml.pjj(), ғ(), _
                             MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                             Exit Sub '上代計算未済ならここで中止
                         End If
@@ -909,10 +912,10 @@ Partial Public Class maincad
                 If mh.HozonCHK = True Then
                     mh.Kaisu31 = mh.Kaisu31 + 1
                     If mh.Kaisu31 < 6 Then
-                        MessageBox.Show(pjh() & (5 - mh.Kaisu31) & pji(), ғ(), _
+                        MessageBox.Show(ml.pjh() & (5 - mh.Kaisu31) & ml.pji(), ғ(), _
                         MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                     Else
-                        MessageBox.Show(pjj(), ғ(), _
+                        MessageBox.Show(ml.pjj(), ғ(), _
                         MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                         Exit Sub '計算未済ならここで中止
                     End If
@@ -991,10 +994,10 @@ Partial Public Class maincad
                 If mh.HozonCHK = True Then '計算必要性
                     mh.Kaisu32 = mh.Kaisu32 + 1
                     If mh.Kaisu32 < 6 Then
-                        MessageBox.Show(pjh() & (5 - mh.Kaisu32) & pji(), ғ(), _
+                        MessageBox.Show(ml.pjh() & (5 - mh.Kaisu32) & ml.pji(), ғ(), _
                         MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                     Else
-                        MessageBox.Show(pjj(), ғ(), _
+                        MessageBox.Show(ml.pjj(), ғ(), _
                         MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                         Exit Sub '計算未済ならここで中止
                     End If
@@ -1009,7 +1012,7 @@ Partial Public Class maincad
                     ' With no diagonal axes, a message is shown and the previous view is restored.
                     ' Otherwise NTori starts at 1.
                     If mh.NanameSinCount = 0 Then
-                        MessageBox.Show(pjl(), kfm(), _
+                        MessageBox.Show(ml.pjl(), kfm(), _
                         MessageBoxButtons.OK, _
                         MessageBoxIcon.Exclamation)
                     Else
@@ -1068,10 +1071,10 @@ Partial Public Class maincad
                 If mh.HozonCHK = True Then '計算必要性
                     mh.Kaisu33 = mh.Kaisu33 + 1
                     If mh.Kaisu33 < 6 Then
-                        MessageBox.Show(pjh() & (5 - mh.Kaisu33) & pji(), ғ(), _
+                        MessageBox.Show(ml.pjh() & (5 - mh.Kaisu33) & ml.pji(), ғ(), _
                         MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                     Else
-                        MessageBox.Show(pjj(), ғ(), _
+                        MessageBox.Show(ml.pjj(), ғ(), _
                         MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                         Exit Sub '計算未済ならここで中止
                     End If
@@ -1090,17 +1093,17 @@ Partial Public Class maincad
                     iij = 1
                     If mh.KeisanHoho = 11 Then
                         If mh.建物重量選択Chk = True Then
-                            MessageBox.Show(pjb(), ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                            MessageBox.Show(ml.pjb(), ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                         ElseIf mh.建物重量選択Chk = False Then
-                            MessageBox.Show(pjc(), ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                            MessageBox.Show(ml.pjc(), ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                         End If
                     ElseIf mh.KeisanHoho = 12 Then
                         If mh.建物重量選択3Chk = 1 Then
-                            MessageBox.Show(pjd(), ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                            MessageBox.Show(ml.pjd(), ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                         ElseIf mh.建物重量選択3Chk = 2 Then
-                            MessageBox.Show(pje(), ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                            MessageBox.Show(ml.pje(), ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                         ElseIf mh.建物重量選択3Chk = 3 Then
-                            MessageBox.Show(pjf(), ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                            MessageBox.Show(ml.pjf(), ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                         End If
                     End If
                 End If
@@ -1538,8 +1541,8 @@ Partial Public Class maincad
                 StatusStrip1.Visible = True
                 ' These labels hold the texts that the overview compares against piq() to decide
                 ' whether the saved floor-plan texts are kept.
-                ToolStripStatusLabel1.Text = pjm()
-                ToolStripStatusLabel2.Text = piq()
+                ToolStripStatusLabel1.Text = ml.pjm()
+                ToolStripStatusLabel2.Text = ml.piq()
                 ToolStripStatusLabel3.Text = ""
                 ToolStripStatusLabel4.Text = ""
                 ＤＸＦ出力ToolStripMenuItem.Enabled = False

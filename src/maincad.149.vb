@@ -2,6 +2,7 @@ Imports Microsoft.VisualBasic.CompilerServices
 
 Partial Public Class maincad
     Inherits Form
+    Private iql As Single
 
     ''' <summary>
     ''' For each storey, finds grid intersections where one or three surrounding corner points lie

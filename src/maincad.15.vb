@@ -2,9 +2,13 @@ Option Explicit On
 
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
+    Private ipe As Point
+    Private ipf As Point
+    Private ipg As Point
 
     'メインタブ-表示-拡大縮小
     Private Sub ToolStrip標準_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStrip開く.Click, ToolStrip再表示.Click, ToolStrip戻る.Click, ToolStrip標準.Click, ToolStrip拡大１.Click, ToolStrip縮小.Click, ToolStrip拡大２.Click, ToolStrip上移動.Click, ToolStrip下移動.Click, ToolStrip左移動.Click, ToolStrip右移動.Click
+        Dim リドロー禁止 As Boolean
         ' 始点X and 始点Y turn ptStart from board pixels back into plan units using the old factor and
         ' the old ioe and iof. This must run before any case changes scaleFactor, because the zoom
         ' cases map the same plan point back with the new factor. For example, factor 0.02,

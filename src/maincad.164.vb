@@ -109,17 +109,17 @@ Partial Public Class maincad
         End If
 
         ' The late-bound results are Object values, and kfa sets how every label is displayed.
-        Label簡易１階Ｘ面積.Text = Format(mh.KaniMitukeMensekiX(1), kfa)
+        Label簡易１階Ｘ面積.Text = Format(mh.KaniMitukeMensekiX(1), ml.kfa)
 
-        Label簡易１階Ｙ面積.Text = Format(mh.KaniMitukeMensekiY(1), kfa)
+        Label簡易１階Ｙ面積.Text = Format(mh.KaniMitukeMensekiY(1), ml.kfa)
 
-        Label簡易２階Ｘ面積.Text = Format(mh.KaniMitukeMensekiX(2), kfa)
+        Label簡易２階Ｘ面積.Text = Format(mh.KaniMitukeMensekiX(2), ml.kfa)
 
-        Label簡易２階Ｙ面積.Text = Format(mh.KaniMitukeMensekiY(2), kfa)
+        Label簡易２階Ｙ面積.Text = Format(mh.KaniMitukeMensekiY(2), ml.kfa)
 
-        Label簡易３階Ｘ面積.Text = Format(mh.KaniMitukeMensekiX(3), kfa)
+        Label簡易３階Ｘ面積.Text = Format(mh.KaniMitukeMensekiX(3), ml.kfa)
 
-        Label簡易３階Ｙ面積.Text = Format(mh.KaniMitukeMensekiY(3), kfa)
+        Label簡易３階Ｙ面積.Text = Format(mh.KaniMitukeMensekiY(3), ml.kfa)
 
     End Sub
 

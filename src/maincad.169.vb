@@ -3,6 +3,7 @@ Imports System.IO
 
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
+    Private iqh As String
 
     Private Sub tgy()
 
@@ -26,10 +27,10 @@ Partial Public Class maincad
         ' the first ListBox1 item, 111 uses RirekiName, and any other value uses iqh or the
         ' dialog's file.
         If FileChk = 100 Then
-            wFile = KihonFolder & khn
+            wFile = KihonFolder & ml.khn
             If Dir(wFile) = "" Then
                 System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
-                System.Windows.Forms.MessageBox.Show(ErrorMessage02, msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                System.Windows.Forms.MessageBox.Show(ml.ErrorMessage02, ml.msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
             ' When HAYAIMONOGATI is set, the hidden file named by KanriPCname is found with
@@ -57,7 +58,7 @@ Partial Public Class maincad
             wFile = ListBox1.Items(0).ToString
             If Dir(wFile) = "" Then
                 System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
-                System.Windows.Forms.MessageBox.Show(ErrorMessage02, msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                System.Windows.Forms.MessageBox.Show(ml.ErrorMessage02, ml.msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
             ' Start every header slot as "" so the comparison with ooi works on a string even if
@@ -72,13 +73,13 @@ Partial Public Class maincad
             ' around FileNew.
             FileGet(iqa, wMoji)
             FileClose(iqa)
-            If wMoji(0) = ooi Then
+            If wMoji(0) = ml.ooi Then
 ' The 111 branch jumps here after its own header check, so it shares the full read below and the
 ' GoTo i1.
 i5:
 
             Else
-                MessageBox.Show(ErrorMessage08, msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.ErrorMessage08, ml.msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                 ioj = True
                 Call FileNew()
                 ioj = False
@@ -94,7 +95,7 @@ i5:
             wFile = RirekiName
             If Dir(wFile) = "" Then
                 System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
-                System.Windows.Forms.MessageBox.Show(ErrorMessage02, msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                System.Windows.Forms.MessageBox.Show(ml.ErrorMessage02, ml.msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
             For i = 0 To 10
@@ -104,10 +105,10 @@ i5:
             FileOpen(iqa, wFile, OpenMode.Binary, OpenAccess.Read, OpenShare.Default, -1)
             FileGet(iqa, wMoji)
             FileClose(iqa)
-            If wMoji(0) = ooi Then
+            If wMoji(0) = ml.ooi Then
                 GoTo i5
             Else
-                MessageBox.Show(ErrorMessage08, msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.ErrorMessage08, ml.msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                 ioj = True
                 Call FileNew()
                 ioj = False
@@ -122,7 +123,7 @@ i5:
             End If
             If Dir(wFile) = "" Then
                 System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default        'カーソルを元に戻す
-                System.Windows.Forms.MessageBox.Show(ErrorMessage02, msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                System.Windows.Forms.MessageBox.Show(ml.ErrorMessage02, ml.msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
             For i = 0 To 10
@@ -132,9 +133,9 @@ i5:
             FileOpen(iqa, wFile, OpenMode.Binary, OpenAccess.Read, OpenShare.Default, -1)
             FileGet(iqa, wMoji)
             FileClose(iqa)
-            If wMoji(0) = ooi Then
+            If wMoji(0) = ml.ooi Then
             Else
-                MessageBox.Show(ErrorMessage08, msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.ErrorMessage08, ml.msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                 ioj = True
                 Call FileNew()
                 ioj = False
@@ -229,93 +230,93 @@ i1:
             End If
         Next i
         If Val(TokuYukaSiyo(0, 1)) > 0 Then
-            Text床倍率1.Text = Format(Val(TokuYukaSiyo(0, 1)), kfa)
+            Text床倍率1.Text = Format(Val(TokuYukaSiyo(0, 1)), ml.kfa)
         End If
         If Val(TokuYukaSiyo(1, 1)) > 0 Then
-            Text床倍率2.Text = Format(Val(TokuYukaSiyo(1, 1)), kfa)
+            Text床倍率2.Text = Format(Val(TokuYukaSiyo(1, 1)), ml.kfa)
         End If
         If Val(TokuYukaSiyo(2, 1)) > 0 Then
-            Text床倍率3.Text = Format(Val(TokuYukaSiyo(2, 1)), kfa)
+            Text床倍率3.Text = Format(Val(TokuYukaSiyo(2, 1)), ml.kfa)
         End If
         If Val(TokuYukaSiyo(3, 1)) > 0 Then
-            Text床倍率4.Text = Format(Val(TokuYukaSiyo(3, 1)), kfa)
+            Text床倍率4.Text = Format(Val(TokuYukaSiyo(3, 1)), ml.kfa)
         End If
         If Val(TokuYukaSiyo(4, 1)) > 0 Then
-            Text床倍率5.Text = Format(Val(TokuYukaSiyo(4, 1)), kfa)
+            Text床倍率5.Text = Format(Val(TokuYukaSiyo(4, 1)), ml.kfa)
         End If
         ' The flag decides whether the 11 nko-separated names go to Kanamono or to Kanamono1. The
         ' first ten must each end with nko. wData(42) is cut down in place as it is read.
         KanaKanriCHK = CBool(wData(41))                                 '金物一覧管理フラグ
         If KanaKanriCHK Then
-            Kanamono(0) = Left(wData(42), InStr(wData(42), nko) - 1)
-            wData(42) = Mid(wData(42), InStr(wData(42), nko) + 1)
-            Kanamono(1) = Left(wData(42), InStr(wData(42), nko) - 1)
-            wData(42) = Mid(wData(42), InStr(wData(42), nko) + 1)
-            Kanamono(2) = Left(wData(42), InStr(wData(42), nko) - 1)
-            wData(42) = Mid(wData(42), InStr(wData(42), nko) + 1)
-            Kanamono(3) = Left(wData(42), InStr(wData(42), nko) - 1)
-            wData(42) = Mid(wData(42), InStr(wData(42), nko) + 1)
-            Kanamono(4) = Left(wData(42), InStr(wData(42), nko) - 1)
-            wData(42) = Mid(wData(42), InStr(wData(42), nko) + 1)
-            Kanamono(5) = Left(wData(42), InStr(wData(42), nko) - 1)
-            wData(42) = Mid(wData(42), InStr(wData(42), nko) + 1)
-            Kanamono(6) = Left(wData(42), InStr(wData(42), nko) - 1)
-            wData(42) = Mid(wData(42), InStr(wData(42), nko) + 1)
-            Kanamono(7) = Left(wData(42), InStr(wData(42), nko) - 1)
-            wData(42) = Mid(wData(42), InStr(wData(42), nko) + 1)
-            Kanamono(8) = Left(wData(42), InStr(wData(42), nko) - 1)
-            wData(42) = Mid(wData(42), InStr(wData(42), nko) + 1)
-            Kanamono(9) = Left(wData(42), InStr(wData(42), nko) - 1)
-            wData(42) = Mid(wData(42), InStr(wData(42), nko) + 1)
+            Kanamono(0) = Left(wData(42), InStr(wData(42), ml.nko) - 1)
+            wData(42) = Mid(wData(42), InStr(wData(42), ml.nko) + 1)
+            Kanamono(1) = Left(wData(42), InStr(wData(42), ml.nko) - 1)
+            wData(42) = Mid(wData(42), InStr(wData(42), ml.nko) + 1)
+            Kanamono(2) = Left(wData(42), InStr(wData(42), ml.nko) - 1)
+            wData(42) = Mid(wData(42), InStr(wData(42), ml.nko) + 1)
+            Kanamono(3) = Left(wData(42), InStr(wData(42), ml.nko) - 1)
+            wData(42) = Mid(wData(42), InStr(wData(42), ml.nko) + 1)
+            Kanamono(4) = Left(wData(42), InStr(wData(42), ml.nko) - 1)
+            wData(42) = Mid(wData(42), InStr(wData(42), ml.nko) + 1)
+            Kanamono(5) = Left(wData(42), InStr(wData(42), ml.nko) - 1)
+            wData(42) = Mid(wData(42), InStr(wData(42), ml.nko) + 1)
+            Kanamono(6) = Left(wData(42), InStr(wData(42), ml.nko) - 1)
+            wData(42) = Mid(wData(42), InStr(wData(42), ml.nko) + 1)
+            Kanamono(7) = Left(wData(42), InStr(wData(42), ml.nko) - 1)
+            wData(42) = Mid(wData(42), InStr(wData(42), ml.nko) + 1)
+            Kanamono(8) = Left(wData(42), InStr(wData(42), ml.nko) - 1)
+            wData(42) = Mid(wData(42), InStr(wData(42), ml.nko) + 1)
+            Kanamono(9) = Left(wData(42), InStr(wData(42), ml.nko) - 1)
+            wData(42) = Mid(wData(42), InStr(wData(42), ml.nko) + 1)
             Kanamono(10) = wData(42)
             For i = 0 To 10
                 Kanamono(i) = Trim(Kanamono(i))
             Next
         Else
-            Kanamono1(0) = Left(wData(42), InStr(wData(42), nko) - 1)
-            wData(42) = Mid(wData(42), InStr(wData(42), nko) + 1)
-            Kanamono1(1) = Left(wData(42), InStr(wData(42), nko) - 1)
-            wData(42) = Mid(wData(42), InStr(wData(42), nko) + 1)
-            Kanamono1(2) = Left(wData(42), InStr(wData(42), nko) - 1)
-            wData(42) = Mid(wData(42), InStr(wData(42), nko) + 1)
-            Kanamono1(3) = Left(wData(42), InStr(wData(42), nko) - 1)
-            wData(42) = Mid(wData(42), InStr(wData(42), nko) + 1)
-            Kanamono1(4) = Left(wData(42), InStr(wData(42), nko) - 1)
-            wData(42) = Mid(wData(42), InStr(wData(42), nko) + 1)
-            Kanamono1(5) = Left(wData(42), InStr(wData(42), nko) - 1)
-            wData(42) = Mid(wData(42), InStr(wData(42), nko) + 1)
-            Kanamono1(6) = Left(wData(42), InStr(wData(42), nko) - 1)
-            wData(42) = Mid(wData(42), InStr(wData(42), nko) + 1)
-            Kanamono1(7) = Left(wData(42), InStr(wData(42), nko) - 1)
-            wData(42) = Mid(wData(42), InStr(wData(42), nko) + 1)
-            Kanamono1(8) = Left(wData(42), InStr(wData(42), nko) - 1)
-            wData(42) = Mid(wData(42), InStr(wData(42), nko) + 1)
-            Kanamono1(9) = Left(wData(42), InStr(wData(42), nko) - 1)
-            wData(42) = Mid(wData(42), InStr(wData(42), nko) + 1)
+            Kanamono1(0) = Left(wData(42), InStr(wData(42), ml.nko) - 1)
+            wData(42) = Mid(wData(42), InStr(wData(42), ml.nko) + 1)
+            Kanamono1(1) = Left(wData(42), InStr(wData(42), ml.nko) - 1)
+            wData(42) = Mid(wData(42), InStr(wData(42), ml.nko) + 1)
+            Kanamono1(2) = Left(wData(42), InStr(wData(42), ml.nko) - 1)
+            wData(42) = Mid(wData(42), InStr(wData(42), ml.nko) + 1)
+            Kanamono1(3) = Left(wData(42), InStr(wData(42), ml.nko) - 1)
+            wData(42) = Mid(wData(42), InStr(wData(42), ml.nko) + 1)
+            Kanamono1(4) = Left(wData(42), InStr(wData(42), ml.nko) - 1)
+            wData(42) = Mid(wData(42), InStr(wData(42), ml.nko) + 1)
+            Kanamono1(5) = Left(wData(42), InStr(wData(42), ml.nko) - 1)
+            wData(42) = Mid(wData(42), InStr(wData(42), ml.nko) + 1)
+            Kanamono1(6) = Left(wData(42), InStr(wData(42), ml.nko) - 1)
+            wData(42) = Mid(wData(42), InStr(wData(42), ml.nko) + 1)
+            Kanamono1(7) = Left(wData(42), InStr(wData(42), ml.nko) - 1)
+            wData(42) = Mid(wData(42), InStr(wData(42), ml.nko) + 1)
+            Kanamono1(8) = Left(wData(42), InStr(wData(42), ml.nko) - 1)
+            wData(42) = Mid(wData(42), InStr(wData(42), ml.nko) + 1)
+            Kanamono1(9) = Left(wData(42), InStr(wData(42), ml.nko) - 1)
+            wData(42) = Mid(wData(42), InStr(wData(42), ml.nko) + 1)
             Kanamono1(10) = wData(42)
             ' wData(67) is split only when it contains nko. Otherwise KanaITIRAN(3,*) keeps its
             ' earlier contents, and row 0 is still copied from row 3 below.
-            If InStr(wData(67), nko) > 0 Then
-                KanaITIRAN(3, 0) = Left(wData(67), InStr(wData(67), nko) - 1)
-                wData(67) = Mid(wData(67), InStr(wData(67), nko) + 1)
-                KanaITIRAN(3, 1) = Left(wData(67), InStr(wData(67), nko) - 1)
-                wData(67) = Mid(wData(67), InStr(wData(67), nko) + 1)
-                KanaITIRAN(3, 2) = Left(wData(67), InStr(wData(67), nko) - 1)
-                wData(67) = Mid(wData(67), InStr(wData(67), nko) + 1)
-                KanaITIRAN(3, 3) = Left(wData(67), InStr(wData(67), nko) - 1)
-                wData(67) = Mid(wData(67), InStr(wData(67), nko) + 1)
-                KanaITIRAN(3, 4) = Left(wData(67), InStr(wData(67), nko) - 1)
-                wData(67) = Mid(wData(67), InStr(wData(67), nko) + 1)
-                KanaITIRAN(3, 5) = Left(wData(67), InStr(wData(67), nko) - 1)
-                wData(67) = Mid(wData(67), InStr(wData(67), nko) + 1)
-                KanaITIRAN(3, 6) = Left(wData(67), InStr(wData(67), nko) - 1)
-                wData(67) = Mid(wData(67), InStr(wData(67), nko) + 1)
-                KanaITIRAN(3, 7) = Left(wData(67), InStr(wData(67), nko) - 1)
-                wData(67) = Mid(wData(67), InStr(wData(67), nko) + 1)
-                KanaITIRAN(3, 8) = Left(wData(67), InStr(wData(67), nko) - 1)
-                wData(67) = Mid(wData(67), InStr(wData(67), nko) + 1)
-                KanaITIRAN(3, 9) = Left(wData(67), InStr(wData(67), nko) - 1)
-                wData(67) = Mid(wData(67), InStr(wData(67), nko) + 1)
+            If InStr(wData(67), ml.nko) > 0 Then
+                KanaITIRAN(3, 0) = Left(wData(67), InStr(wData(67), ml.nko) - 1)
+                wData(67) = Mid(wData(67), InStr(wData(67), ml.nko) + 1)
+                KanaITIRAN(3, 1) = Left(wData(67), InStr(wData(67), ml.nko) - 1)
+                wData(67) = Mid(wData(67), InStr(wData(67), ml.nko) + 1)
+                KanaITIRAN(3, 2) = Left(wData(67), InStr(wData(67), ml.nko) - 1)
+                wData(67) = Mid(wData(67), InStr(wData(67), ml.nko) + 1)
+                KanaITIRAN(3, 3) = Left(wData(67), InStr(wData(67), ml.nko) - 1)
+                wData(67) = Mid(wData(67), InStr(wData(67), ml.nko) + 1)
+                KanaITIRAN(3, 4) = Left(wData(67), InStr(wData(67), ml.nko) - 1)
+                wData(67) = Mid(wData(67), InStr(wData(67), ml.nko) + 1)
+                KanaITIRAN(3, 5) = Left(wData(67), InStr(wData(67), ml.nko) - 1)
+                wData(67) = Mid(wData(67), InStr(wData(67), ml.nko) + 1)
+                KanaITIRAN(3, 6) = Left(wData(67), InStr(wData(67), ml.nko) - 1)
+                wData(67) = Mid(wData(67), InStr(wData(67), ml.nko) + 1)
+                KanaITIRAN(3, 7) = Left(wData(67), InStr(wData(67), ml.nko) - 1)
+                wData(67) = Mid(wData(67), InStr(wData(67), ml.nko) + 1)
+                KanaITIRAN(3, 8) = Left(wData(67), InStr(wData(67), ml.nko) - 1)
+                wData(67) = Mid(wData(67), InStr(wData(67), ml.nko) + 1)
+                KanaITIRAN(3, 9) = Left(wData(67), InStr(wData(67), ml.nko) - 1)
+                wData(67) = Mid(wData(67), InStr(wData(67), ml.nko) + 1)
                 KanaITIRAN(3, 10) = wData(67)
             End If
             For i = 0 To 10
@@ -325,56 +326,56 @@ i1:
             Next
         End If
         ' Three heights separated by two nko. Val turns non-numeric text into 0.
-        UtinoriTakasa(0) = Val(Left(wData(43), InStr(wData(43), nko) - 1))
-        wData(43) = Mid(wData(43), InStr(wData(43), nko) + 1)
-        UtinoriTakasa(1) = Val(Left(wData(43), InStr(wData(43), nko) - 1))
-        wData(43) = Mid(wData(43), InStr(wData(43), nko) + 1)
+        UtinoriTakasa(0) = Val(Left(wData(43), InStr(wData(43), ml.nko) - 1))
+        wData(43) = Mid(wData(43), InStr(wData(43), ml.nko) + 1)
+        UtinoriTakasa(1) = Val(Left(wData(43), InStr(wData(43), ml.nko) - 1))
+        wData(43) = Mid(wData(43), InStr(wData(43), ml.nko) + 1)
         UtinoriTakasa(2) = Val(wData(43))
 
         ' Seven heights separated by six nko.
-        JUNTAITakasa(0) = Val(Left(wData(44), InStr(wData(44), nko) - 1))
-        wData(44) = Mid(wData(44), InStr(wData(44), nko) + 1)
-        JUNTAITakasa(1) = Val(Left(wData(44), InStr(wData(44), nko) - 1))
-        wData(44) = Mid(wData(44), InStr(wData(44), nko) + 1)
-        JUNTAITakasa(2) = Val(Left(wData(44), InStr(wData(44), nko) - 1))
-        wData(44) = Mid(wData(44), InStr(wData(44), nko) + 1)
-        JUNTAITakasa(3) = Val(Left(wData(44), InStr(wData(44), nko) - 1))
-        wData(44) = Mid(wData(44), InStr(wData(44), nko) + 1)
-        JUNTAITakasa(4) = Val(Left(wData(44), InStr(wData(44), nko) - 1))
-        wData(44) = Mid(wData(44), InStr(wData(44), nko) + 1)
-        JUNTAITakasa(5) = Val(Left(wData(44), InStr(wData(44), nko) - 1))
-        wData(44) = Mid(wData(44), InStr(wData(44), nko) + 1)
+        JUNTAITakasa(0) = Val(Left(wData(44), InStr(wData(44), ml.nko) - 1))
+        wData(44) = Mid(wData(44), InStr(wData(44), ml.nko) + 1)
+        JUNTAITakasa(1) = Val(Left(wData(44), InStr(wData(44), ml.nko) - 1))
+        wData(44) = Mid(wData(44), InStr(wData(44), ml.nko) + 1)
+        JUNTAITakasa(2) = Val(Left(wData(44), InStr(wData(44), ml.nko) - 1))
+        wData(44) = Mid(wData(44), InStr(wData(44), ml.nko) + 1)
+        JUNTAITakasa(3) = Val(Left(wData(44), InStr(wData(44), ml.nko) - 1))
+        wData(44) = Mid(wData(44), InStr(wData(44), ml.nko) + 1)
+        JUNTAITakasa(4) = Val(Left(wData(44), InStr(wData(44), ml.nko) - 1))
+        wData(44) = Mid(wData(44), InStr(wData(44), ml.nko) + 1)
+        JUNTAITakasa(5) = Val(Left(wData(44), InStr(wData(44), ml.nko) - 1))
+        wData(44) = Mid(wData(44), InStr(wData(44), ml.nko) + 1)
         JUNTAITakasa(6) = Val(wData(44))
 
         ' Six name/value pairs in one string, 12 fields and 11 separators. Only the values pass
         ' through Val.
-        MenZaiSeino(0, 0) = Left(wData(45), InStr(wData(45), nko) - 1)
-        wData(45) = Mid(wData(45), InStr(wData(45), nko) + 1)
-        MenZaiSeino(0, 1) = Val(Left(wData(45), InStr(wData(45), nko) - 1))
-        wData(45) = Mid(wData(45), InStr(wData(45), nko) + 1)
+        MenZaiSeino(0, 0) = Left(wData(45), InStr(wData(45), ml.nko) - 1)
+        wData(45) = Mid(wData(45), InStr(wData(45), ml.nko) + 1)
+        MenZaiSeino(0, 1) = Val(Left(wData(45), InStr(wData(45), ml.nko) - 1))
+        wData(45) = Mid(wData(45), InStr(wData(45), ml.nko) + 1)
 
-        MenZaiSeino(1, 0) = Left(wData(45), InStr(wData(45), nko) - 1)
-        wData(45) = Mid(wData(45), InStr(wData(45), nko) + 1)
-        MenZaiSeino(1, 1) = Val(Left(wData(45), InStr(wData(45), nko) - 1))
-        wData(45) = Mid(wData(45), InStr(wData(45), nko) + 1)
+        MenZaiSeino(1, 0) = Left(wData(45), InStr(wData(45), ml.nko) - 1)
+        wData(45) = Mid(wData(45), InStr(wData(45), ml.nko) + 1)
+        MenZaiSeino(1, 1) = Val(Left(wData(45), InStr(wData(45), ml.nko) - 1))
+        wData(45) = Mid(wData(45), InStr(wData(45), ml.nko) + 1)
 
-        MenZaiSeino(2, 0) = Left(wData(45), InStr(wData(45), nko) - 1)
-        wData(45) = Mid(wData(45), InStr(wData(45), nko) + 1)
-        MenZaiSeino(2, 1) = Val(Left(wData(45), InStr(wData(45), nko) - 1))
-        wData(45) = Mid(wData(45), InStr(wData(45), nko) + 1)
+        MenZaiSeino(2, 0) = Left(wData(45), InStr(wData(45), ml.nko) - 1)
+        wData(45) = Mid(wData(45), InStr(wData(45), ml.nko) + 1)
+        MenZaiSeino(2, 1) = Val(Left(wData(45), InStr(wData(45), ml.nko) - 1))
+        wData(45) = Mid(wData(45), InStr(wData(45), ml.nko) + 1)
 
-        MenZaiSeino(3, 0) = Left(wData(45), InStr(wData(45), nko) - 1)
-        wData(45) = Mid(wData(45), InStr(wData(45), nko) + 1)
-        MenZaiSeino(3, 1) = Val(Left(wData(45), InStr(wData(45), nko) - 1))
-        wData(45) = Mid(wData(45), InStr(wData(45), nko) + 1)
+        MenZaiSeino(3, 0) = Left(wData(45), InStr(wData(45), ml.nko) - 1)
+        wData(45) = Mid(wData(45), InStr(wData(45), ml.nko) + 1)
+        MenZaiSeino(3, 1) = Val(Left(wData(45), InStr(wData(45), ml.nko) - 1))
+        wData(45) = Mid(wData(45), InStr(wData(45), ml.nko) + 1)
 
-        MenZaiSeino(4, 0) = Left(wData(45), InStr(wData(45), nko) - 1)
-        wData(45) = Mid(wData(45), InStr(wData(45), nko) + 1)
-        MenZaiSeino(4, 1) = Val(Left(wData(45), InStr(wData(45), nko) - 1))
-        wData(45) = Mid(wData(45), InStr(wData(45), nko) + 1)
+        MenZaiSeino(4, 0) = Left(wData(45), InStr(wData(45), ml.nko) - 1)
+        wData(45) = Mid(wData(45), InStr(wData(45), ml.nko) + 1)
+        MenZaiSeino(4, 1) = Val(Left(wData(45), InStr(wData(45), ml.nko) - 1))
+        wData(45) = Mid(wData(45), InStr(wData(45), ml.nko) + 1)
 
-        MenZaiSeino(5, 0) = Left(wData(45), InStr(wData(45), nko) - 1)
-        wData(45) = Mid(wData(45), InStr(wData(45), nko) + 1)
+        MenZaiSeino(5, 0) = Left(wData(45), InStr(wData(45), ml.nko) - 1)
+        wData(45) = Mid(wData(45), InStr(wData(45), ml.nko) + 1)
         MenZaiSeino(5, 1) = Val(wData(45))
 
 
@@ -398,7 +399,7 @@ i1:
 
         ' For these flags kjj means off and any other value, empty included, means on. The flags
         ' tested against mxc work the other way: only mxc means on.
-        If wData(46) = kjj Then                       '土塗壁５倍のチェック初期
+        If wData(46) = ml.kjj Then                       '土塗壁５倍のチェック初期
             TutinuriKABEChk = False
             壁倍率05を土塗壁ToolStripMenuItem.Checked = False
         Else
@@ -406,7 +407,7 @@ i1:
             壁倍率05を土塗壁ToolStripMenuItem.Checked = True
         End If
 
-        If wData(70) = mxc Then                       '鉄筋９かけのチェック
+        If wData(70) = ml.mxc Then                       '鉄筋９かけのチェック
             Tekkin9Chk = True
         Else
             Tekkin9Chk = False
@@ -414,28 +415,28 @@ i1:
         TakakuYukaCount = wData(71)
         Kaku3Count = wData(72)
 
-        If wData(48) = kjj Then
+        If wData(48) = ml.kjj Then
             NSUJIKAICHK = False                                        'ＮＳジャッカイチェック'default:継手短縮チェックが無いフラグ
         Else
             NSUJIKAICHK = True                                        'ＮＳジャッカイチェック'以降：継手短縮チェックが有るフラグ
         End If
 
-        If wData(49) = kjj Then
+        If wData(49) = ml.kjj Then
             TantyuKeisanCHK = False                                   '短長計算チェック初期
         Else
             TantyuKeisanCHK = True                                   '短長計算チェック
         End If
 
-        If wData(50) = mxc Then                       '９００未満算定のチェック
+        If wData(50) = ml.mxc Then                       '９００未満算定のチェック
             Miman900Chk = True
         Else
             Miman900Chk = False
         End If
 
         ' DFRenkabe changes only for mxc or kjj. Any other value keeps the current setting.
-        If wData(75) = mxc Then
+        If wData(75) = ml.mxc Then
             DFRenkabe = True                          '連Ｋ壁チェックの場合'連Ｋ壁の建物重量と面積の比に依らない
-        ElseIf wData(75) = kjj Then
+        ElseIf wData(75) = ml.kjj Then
             DFRenkabe = False                        '設定なしの場合'連Ｋ壁の建物重量と面積の比に依らない（大）
         End If
 
@@ -527,14 +528,14 @@ i1:
             ' every other type uses 1 to 4.
             If CadData(i, 0) = 3 Or CadData(i, 0) = 6 Or CadData(i, 0) = 8 Or CadData(i, 0) = 9 Then
                 For j = 1 To 2
-                    If InStr(Str(CadData(i, j)), kfe) > 0 Then                 '算出する
-                        If Right(Mid(Str(CadData(i, j)), InStr(Str(CadData(i, j)), kfe), 2), 1) = kfc Then       '算出しない
+                    If InStr(Str(CadData(i, j)), ml.kfe) > 0 Then                 '算出する
+                        If Right(Mid(Str(CadData(i, j)), InStr(Str(CadData(i, j)), ml.kfe), 2), 1) = ml.kfc Then       '算出しない
                             If CadData(i, j) > 0 Then
                                 CadData(i, j) = CadData(i, j) + 0.1           '算出しないは５ｘが０．５に変換される．逆に有る場合は+0.05になるから必ず最後が５にはならない
                             ElseIf CadData(i, j) < 0 Then
                                 CadData(i, j) = CadData(i, j) - 0.1           '算出しないは５ｘが０．５に変換される．逆に有る場合は+0.05になるから必ず最後が５にはならない
                             End If
-                        ElseIf Right(Mid(Str(CadData(i, j)), InStr(Str(CadData(i, j)), kfe), 2), 1) = Γ Then     '算出する
+                        ElseIf Right(Mid(Str(CadData(i, j)), InStr(Str(CadData(i, j)), ml.kfe), 2), 1) = ml.Γ Then     '算出する
                             If CadData(i, j) > 0 Then
                                 CadData(i, j) = CadData(i, j) - 0.1           '算出しないは５ｘが０．５に変換される．逆に有る場合は+0.05になるから必ず最後が５にはならない
                             ElseIf CadData(i, j) < 0 Then
@@ -545,14 +546,14 @@ i1:
                 Next j
             Else
                 For j = 1 To 4
-                    If InStr(Str(CadData(i, j)), kfe) > 0 Then                 '算出する
-                        If Right(Mid(Str(CadData(i, j)), InStr(Str(CadData(i, j)), kfe), 2), 1) = kfc Then       '算出しない
+                    If InStr(Str(CadData(i, j)), ml.kfe) > 0 Then                 '算出する
+                        If Right(Mid(Str(CadData(i, j)), InStr(Str(CadData(i, j)), ml.kfe), 2), 1) = ml.kfc Then       '算出しない
                             If CadData(i, j) > 0 Then
                                 CadData(i, j) = CadData(i, j) + 0.1           '算出しないは５ｘが０．５に変換される．逆に有る場合は+0.05になるから必ず最後が５にはならない
                             ElseIf CadData(i, j) < 0 Then
                                 CadData(i, j) = CadData(i, j) - 0.1           '算出しないは５ｘが０．５に変換される．逆に有る場合は+0.05になるから必ず最後が５にはならない
                             End If
-                        ElseIf Right(Mid(Str(CadData(i, j)), InStr(Str(CadData(i, j)), kfe), 2), 1) = Γ Then     '算出する
+                        ElseIf Right(Mid(Str(CadData(i, j)), InStr(Str(CadData(i, j)), ml.kfe), 2), 1) = ml.Γ Then     '算出する
                             If CadData(i, j) > 0 Then
                                 CadData(i, j) = CadData(i, j) - 0.1           '算出しないは５ｘが０．５に変換される．逆に有る場合は+0.05になるから必ず最後が５にはならない
                             ElseIf CadData(i, j) < 0 Then
@@ -586,7 +587,7 @@ i1:
         ' always passes. Tag ook passes only when the number is high enough. SinData columns 20 to
         ' 29 sit at 30000 + row*10 + column, so row 1 column 20 is wData(30030). Older files get
         ' zeros.
-        If wData(0) = ooi Or (wData(0) = ook And Val(Trim(Mid(wData(1), 4))) >= 2.75) Then
+        If wData(0) = ml.ooi Or (wData(0) = ml.ook And Val(Trim(Mid(wData(1), 4))) >= 2.75) Then
             For i = 1 To 100                               '最大データ数（ラインデータ）'データのチェック
                 For j = 20 To 29
                     SinData(i, j) = wData(30000 + i * 10 + j)     ' 筋かい情報の読込み
@@ -618,8 +619,8 @@ i1:
         ' row i at 100 + 10i, Y row i at 10200 + 10i. ook newer than 1.1 up to 1.18 reads 200 rows
         ' from wData 30000+ and 33000+. Every other file leaves the Dxf data and Radio軸組工法 as they
         ' were.
-        If wData(0) = ooi Or (wData(0) = ook And Val(Trim(Mid(wData(1), 4))) > 1.1) Then  ' 2010/11ダイカスト筋交金物追加に対応して拡張
-            If wData(0) = ooi Or (wData(0) = ook And Val(Trim(Mid(wData(1), 4))) > 1.18) Then  '2010/11ダイカスト筋交金物追加に対応して拡張
+        If wData(0) = ml.ooi Or (wData(0) = ml.ook And Val(Trim(Mid(wData(1), 4))) > 1.1) Then  ' 2010/11ダイカスト筋交金物追加に対応して拡張
+            If wData(0) = ml.ooi Or (wData(0) = ml.ook And Val(Trim(Mid(wData(1), 4))) > 1.18) Then  '2010/11ダイカスト筋交金物追加に対応して拡張
 
                 DxfDataXcount = wXY(0)
                 DxfWidthX(0) = wXY(1)
@@ -664,14 +665,14 @@ i1:
         End If
 
         ' Axis names load only from files newer than 1.54. Older files keep the current values.
-        If wData(0) = ooi Or (wData(0) = ook And Val(Trim(Mid(wData(1), 4))) > 1.54) Then
+        If wData(0) = ml.ooi Or (wData(0) = ml.ook And Val(Trim(Mid(wData(1), 4))) > 1.54) Then
             XJikumei = Val(wXY(35100))                        'X軸名
             YJikumei = Val(wXY(35101))                        'Y軸名
         End If
         SinGenten = Val(wXY(35102))                       '筋かいの原点座標
         ' Applied only when the value is mxc or kjj. The value is assigned straight to Checked, so
         ' it must convert to Boolean. Other values leave the three menu items unchanged.
-        If wXY(35103) = mxc Or wXY(35103) = kjj Then                       '軸名表示＋任意入力チェック
+        If wXY(35103) = ml.mxc Or wXY(35103) = ml.kjj Then                       '軸名表示＋任意入力チェック
             任意軸名ToolStripMenuItem.Checked = wXY(35103)
             If 任意軸名ToolStripMenuItem.Checked = True Then
                 環境設定内容ToolStripMenuItem.Checked = False
@@ -683,7 +684,7 @@ i1:
         End If
         ' The oblique brace count sits at 34000, and row i (1 to 20) at 34000 + 10i, so row 1
         ' starts at 34010.
-        If wData(0) = ooi Or (wData(0) = ook And Val(Trim(Mid(wData(1), 4))) > 1.55) Then
+        If wData(0) = ml.ooi Or (wData(0) = ml.ook And Val(Trim(Mid(wData(1), 4))) > 1.55) Then
             NanameSinCount = wXY(34000)
             For i = 1 To 20
                 For j = 0 To 9
@@ -691,14 +692,14 @@ i1:
                 Next
             Next
         End If
-        If wXY(35111) = mxc Then                       '土塗壁外倍率を１０以上のチェックON
+        If wXY(35111) = ml.mxc Then                       '土塗壁外倍率を１０以上のチェックON
             TutiKABEBairituChk = True
             土塗壁倍率を１０以上ToolStripMenuItem.Checked = True
         Else
             TutiKABEBairituChk = False                            '土塗壁外倍率を１０以上のチェックOFF
             土塗壁倍率を１０以上ToolStripMenuItem.Checked = False
         End If
-        If wData(0) = ooi Or (wData(0) = ook And Val(Trim(Mid(wData(1), 4))) > 1.61) Then
+        If wData(0) = ml.ooi Or (wData(0) = ml.ook And Val(Trim(Mid(wData(1), 4))) > 1.61) Then
             DanperName = wXY(35500)                                       '制震金具名称
             DanperBairitu = Val(wXY(35501))                               '制震壁量１
             DanperBairitu1 = Val(wXY(35503))                              '制震壁量２
@@ -780,17 +781,17 @@ i1:
         ' to (7) unchanged.
         If wXY(35510) <> "" Then
             YaneYukaJuryo(8) = wXY(35510)
-            YaneYukaJuryo(4) = Val(Left(YaneYukaJuryo(8), InStr(YaneYukaJuryo(8), nko) - 1))
-            YaneYukaJuryo(8) = Mid(YaneYukaJuryo(8), InStr(YaneYukaJuryo(8), nko) + 1)
-            YaneYukaJuryo(5) = Val(Left(YaneYukaJuryo(8), InStr(YaneYukaJuryo(8), nko) - 1))
-            YaneYukaJuryo(8) = Mid(YaneYukaJuryo(8), InStr(YaneYukaJuryo(8), nko) + 1)
-            YaneYukaJuryo(6) = Val(Left(YaneYukaJuryo(8), InStr(YaneYukaJuryo(8), nko) - 1))
-            YaneYukaJuryo(7) = Val(Mid(YaneYukaJuryo(8), InStr(YaneYukaJuryo(8), nko) + 1))
+            YaneYukaJuryo(4) = Val(Left(YaneYukaJuryo(8), InStr(YaneYukaJuryo(8), ml.nko) - 1))
+            YaneYukaJuryo(8) = Mid(YaneYukaJuryo(8), InStr(YaneYukaJuryo(8), ml.nko) + 1)
+            YaneYukaJuryo(5) = Val(Left(YaneYukaJuryo(8), InStr(YaneYukaJuryo(8), ml.nko) - 1))
+            YaneYukaJuryo(8) = Mid(YaneYukaJuryo(8), InStr(YaneYukaJuryo(8), ml.nko) + 1)
+            YaneYukaJuryo(6) = Val(Left(YaneYukaJuryo(8), InStr(YaneYukaJuryo(8), ml.nko) - 1))
+            YaneYukaJuryo(7) = Val(Mid(YaneYukaJuryo(8), InStr(YaneYukaJuryo(8), ml.nko) + 1))
         End If
         ' Always turned on after a load, whatever the file holds.
         YaneYukaJuryoChk = True                              '下屋床荷重および自重入力可のチェックをONにする
 
-        If wXY(35519) = mxc Then
+        If wXY(35519) = ml.mxc Then
             TyokuKaberituMensekiChk = True
         Else
             TyokuKaberituMensekiChk = False
@@ -798,10 +799,10 @@ i1:
         If TyokuKaberituMensekiChk Then
             CheckＤＦ壁率比面積.Checked = True
             CheckＤＦ壁率比面積.BackColor = Color.FromArgb(192, 255, 255)
-            CheckＤＦ壁率比面積.Text = DF壁率比面積ON
+            CheckＤＦ壁率比面積.Text = ml.DF壁率比面積ON
         Else
             CheckＤＦ壁率比面積.BackColor = Color.FromKnownColor(KnownColor.Control)
-            CheckＤＦ壁率比面積.Text = DF壁率比面積OFF
+            CheckＤＦ壁率比面積.Text = ml.DF壁率比面積OFF
             CheckＤＦ壁率比面積.Checked = False
         End If
         ' MaxKaberituMenseki(i, j) is wXY(35520 + 10i + j).
@@ -812,15 +813,15 @@ i1:
         Next
         ' These two check boxes are restored only when wXY(35590) is mxc or kjj. Any other value
         ' keeps the current settings.
-        If wXY(35590) = mxc Or wXY(35590) = kjj Then
-            If wXY(35592) = mxc Then  '床面積考慮補正ＯＮ
+        If wXY(35590) = ml.mxc Or wXY(35590) = ml.kjj Then
+            If wXY(35592) = ml.mxc Then  '床面積考慮補正ＯＮ
                 YukamensekiKoryoChk = True
                 Check考慮無床面有.Checked = True
             Else
                 YukamensekiKoryoChk = False
                 Check考慮無床面有.Checked = False
             End If
-            If wXY(35590) = mxc Then '壁量充足基準面積を使用
+            If wXY(35590) = ml.mxc Then '壁量充足基準面積を使用
                 TyokuYukaMensekiChk = True                                          '直床面積チェックＯＮ
             Else
                 TyokuYukaMensekiChk = False                                          '直床面積チェックＯＦＦ
@@ -828,10 +829,10 @@ i1:
             If TyokuYukaMensekiChk Then
                 CheckＤＦ床面積.Checked = True
                 CheckＤＦ床面積.BackColor = Color.FromArgb(192, 255, 255)
-                CheckＤＦ床面積.Text = DF床面積ON
+                CheckＤＦ床面積.Text = ml.DF床面積ON
             Else
                 CheckＤＦ床面積.BackColor = Color.FromKnownColor(KnownColor.Control)
-                CheckＤＦ床面積.Text = DF床面積OFF
+                CheckＤＦ床面積.Text = ml.DF床面積OFF
                 CheckＤＦ床面積.Checked = False
             End If
         End If
@@ -898,7 +899,7 @@ i1:
 
         ' Only files whose tag is neither ooi nor ook, with a version below 1.3, lose the column 5
         ' hardware setting on type 2 rows.
-        If wData(0) = ooi Or wData(0) = ook Then
+        If wData(0) = ml.ooi Or wData(0) = ml.ook Then
         ElseIf Val(Trim(Mid(wData(1), 4))) < 1.3 Then                       '小壁判断導入以前の基礎スパン
             If LineCount <> 0 Then                                                 'データが有るとき
                 For wcnt = 1 To LineCount                                          '筋かいをカウント
@@ -975,9 +976,9 @@ i1:
         ' packed row count.
         JusokuCount = k
         If FormNameChk = False Then
-            Me.Text = nps & Komoku(0)                   '物件名
+            Me.Text = ml.nps & Komoku(0)                   '物件名
         Else
-            Me.Text = nps & FileName
+            Me.Text = ml.nps & FileName
         End If
         ' FindStringExact returns -1 when the stored value is not in the list, which leaves
         ' nothing selected.
@@ -994,21 +995,21 @@ i1:
         Text提出年月日.Text = Komoku(9)               '提出年月日
         Text設計住所２.Text = Komoku(10)              '設計住所２
         Text設計事名２.Text = Komoku(11)              '設計事務所名２
-        Text地震地域係数.Text = Format(JisinTiikiKeisu, kfa)               '地震地域係数
-        Textばらつき.Text = Format(TaisinSeinoBaratuki, kfa)                        '耐震性能等のばらつき（1.5）
+        Text地震地域係数.Text = Format(JisinTiikiKeisu, ml.kfa)               '地震地域係数
+        Textばらつき.Text = Format(TaisinSeinoBaratuki, ml.kfa)                        '耐震性能等のばらつき（1.5）
 
         If Kaidate = 0 Then Radio平家建.Checked = True
         If Kaidate = 1 Then Radio２階建.Checked = True
         If Kaidate = 2 Then Radio３階建.Checked = True
 
         If JibanSyurui = 0 Then
-            Text１種地盤.Text = Format(JibanBairitu, kfa)               '１種地盤
+            Text１種地盤.Text = Format(JibanBairitu, ml.kfa)               '１種地盤
         End If
         If JibanSyurui = 1 Then
-            Text２種地盤.Text = Format(JibanBairitu, kfa)               '２種地盤
+            Text２種地盤.Text = Format(JibanBairitu, ml.kfa)               '２種地盤
         End If
         If JibanSyurui = 2 Then
-            Text３種地盤.Text = Format(JibanBairitu, kfa)               '３種地盤
+            Text３種地盤.Text = Format(JibanBairitu, ml.kfa)               '３種地盤
         End If
         If JibanSyurui = 0 Then Radio１種地盤.Checked = True
         If JibanSyurui = 1 Then Radio２種地盤.Checked = True
@@ -1048,33 +1049,33 @@ i1:
         If MitukeMensekiX(1) = 0 Then
             Text筋かい面Ｘ１.Text = ""
         Else
-            Text筋かい面Ｘ１.Text = Format(MitukeMensekiX(1), kfa)
+            Text筋かい面Ｘ１.Text = Format(MitukeMensekiX(1), ml.kfa)
         End If
         If MitukeMensekiX(2) = 0 Then
             Text筋かい面Ｘ２.Text = ""
         Else
-            Text筋かい面Ｘ２.Text = Format(MitukeMensekiX(2), kfa)
+            Text筋かい面Ｘ２.Text = Format(MitukeMensekiX(2), ml.kfa)
         End If
         If MitukeMensekiX(3) = 0 Then
             Text筋かい面Ｘ３.Text = ""
         Else
-            Text筋かい面Ｘ３.Text = Format(MitukeMensekiX(3), kfa)
+            Text筋かい面Ｘ３.Text = Format(MitukeMensekiX(3), ml.kfa)
         End If
 
         If MitukeMensekiY(1) = 0 Then
             Text筋かい面Ｙ１.Text = ""
         Else
-            Text筋かい面Ｙ１.Text = Format(MitukeMensekiY(1), kfa)
+            Text筋かい面Ｙ１.Text = Format(MitukeMensekiY(1), ml.kfa)
         End If
         If MitukeMensekiY(2) = 0 Then
             Text筋かい面Ｙ２.Text = ""
         Else
-            Text筋かい面Ｙ２.Text = Format(MitukeMensekiY(2), kfa)
+            Text筋かい面Ｙ２.Text = Format(MitukeMensekiY(2), ml.kfa)
         End If
         If MitukeMensekiY(3) = 0 Then
             Text筋かい面Ｙ３.Text = ""
         Else
-            Text筋かい面Ｙ３.Text = Format(MitukeMensekiY(3), kfa)
+            Text筋かい面Ｙ３.Text = Format(MitukeMensekiY(3), ml.kfa)
         End If
         Saisyo1Chk = True
         Check９００未満算定.Checked = Miman900Chk
@@ -1094,22 +1095,22 @@ i1:
         Text腰窓中.Text = CStr(JUNTAITakasa(5))
         Text小窓高.Text = CStr(JUNTAITakasa(6))
         Text準１材質.Text = CStr(MenZaiSeino(0, 0))
-        Text準１倍率.Text = Format(Val(MenZaiSeino(0, 1)), җ)
+        Text準１倍率.Text = Format(Val(MenZaiSeino(0, 1)), ml.җ)
         Text準２材質.Text = CStr(MenZaiSeino(1, 0))
-        Text準２倍率.Text = Format(Val(MenZaiSeino(1, 1)), җ)
+        Text準２倍率.Text = Format(Val(MenZaiSeino(1, 1)), ml.җ)
         Text準３材質.Text = CStr(MenZaiSeino(2, 0))
-        Text準３倍率.Text = Format(Val(MenZaiSeino(2, 1)), җ)
+        Text準３倍率.Text = Format(Val(MenZaiSeino(2, 1)), ml.җ)
         Text準４材質.Text = CStr(MenZaiSeino(3, 0))
-        Text準４倍率.Text = Format(Val(MenZaiSeino(3, 1)), җ)
+        Text準４倍率.Text = Format(Val(MenZaiSeino(3, 1)), ml.җ)
         Text準５材質.Text = CStr(MenZaiSeino(4, 0))
-        Text準５倍率.Text = Format(Val(MenZaiSeino(4, 1)), җ)
+        Text準５倍率.Text = Format(Val(MenZaiSeino(4, 1)), ml.җ)
         ' The first character picks between the first two thickness options and the last character
         ' among the other three. A later match overrides an earlier one in the same group.
-        If Left(MenZaiSeino(5, 0), 1) = Γ Then Radio準６１.Checked = True              '厚：0.7
-        If Left(MenZaiSeino(5, 0), 1) = Α Then Radio準６２.Checked = True              '厚：1.0
-        If Right(MenZaiSeino(5, 0), 1) = Λ Then Radio準６３.Checked = True              '厚：1.2
-        If Right(MenZaiSeino(5, 0), 1) = Ι Then Radio準６４.Checked = True              '厚：1.5
-        If Right(MenZaiSeino(5, 0), 1) = τ Then Radio準６５.Checked = True              '厚：2.2
+        If Left(MenZaiSeino(5, 0), 1) = ml.Γ Then Radio準６１.Checked = True              '厚：0.7
+        If Left(MenZaiSeino(5, 0), 1) = ml.Α Then Radio準６２.Checked = True              '厚：1.0
+        If Right(MenZaiSeino(5, 0), 1) = ml.Λ Then Radio準６３.Checked = True              '厚：1.2
+        If Right(MenZaiSeino(5, 0), 1) = ml.Ι Then Radio準６４.Checked = True              '厚：1.5
+        If Right(MenZaiSeino(5, 0), 1) = ml.τ Then Radio準６５.Checked = True              '厚：2.2
         If Radio準６１.Checked Then
             Radio準６１.BackColor = Color.FromArgb(192, 255, 255)
             Radio準６２.BackColor = Color.FromKnownColor(KnownColor.Control)
@@ -1237,15 +1238,15 @@ TUIKA:
 
         ' Compares environment setting 287 with the file's flag. Yes keeps the file's value, and
         ' No takes the environment's.
-        If KankyoSettei(287) = mxc And Tekkin9Chk = False Then
-            Select Case MessageBox.Show(msg104, msg05, MessageBoxButtons.YesNo, _
+        If KankyoSettei(287) = ml.mxc And Tekkin9Chk = False Then
+            Select Case MessageBox.Show(ml.msg104, ml.msg05, MessageBoxButtons.YesNo, _
             MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
                 Case DialogResult.Yes
                 Case DialogResult.No
                     Tekkin9Chk = True
             End Select
-        ElseIf KankyoSettei(287) <> mxc And Tekkin9Chk = True Then          '設定が鉄筋ありでチェックが無い場合
-            Select Case MessageBox.Show(msg107, msg05, MessageBoxButtons.YesNo, _
+        ElseIf KankyoSettei(287) <> ml.mxc And Tekkin9Chk = True Then          '設定が鉄筋ありでチェックが無い場合
+            Select Case MessageBox.Show(ml.msg107, ml.msg05, MessageBoxButtons.YesNo, _
             MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
                 Case DialogResult.Yes
                 Case DialogResult.No
@@ -1267,7 +1268,7 @@ TUIKA:
         Next
         GoTo JUNKaiko1
 AB:
-        MessageBox.Show(mga08, onr, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        MessageBox.Show(ml.mga08, ml.onr, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
 JUNKaiko1:
 
@@ -1275,9 +1276,9 @@ JUNKaiko1:
         ' is asked. Yes leaves the flag off and No turns it on, and No is the default button. In
         ' every other case with mxc the flag is on. Without mxc, a two-storey building whose flag
         ' is on is asked to keep it. Otherwise the flag is off.
-        If wXY(35110) = mxc Then
+        If wXY(35110) = ml.mxc Then
             If L1HasiraCHK = False And Kaidate = 1 Then 'アーリーバード後2012.06.18追加
-                Select Case MessageBox.Show(msg114, msg115, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
+                Select Case MessageBox.Show(ml.msg114, ml.msg115, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
                     Case DialogResult.Yes
                         L1HasiraCHK = False                                             '１階の柱に接続する場合４－１＝Yes　No:0-0
                         Ｌ１１０ToolStripMenuItem.Checked = False                              'アーリーバード後2012.06.18追加
@@ -1293,7 +1294,7 @@ JUNKaiko1:
                 Ｌ１１２ToolStripMenuItem.Checked = False                               'アーリーバード後2012.06.18追加
             End If
         ElseIf L1HasiraCHK = True And Kaidate = 1 Then
-            Select Case MessageBox.Show(msg116, msg115, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
+            Select Case MessageBox.Show(ml.msg116, ml.msg115, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
                 Case DialogResult.Yes
                     L1HasiraCHK = True                                        'アーリーバード後2012.06.18追加
                     Ｌ１１０ToolStripMenuItem.Checked = True                        'アーリーバード後2012.06.18追加
@@ -1313,23 +1314,23 @@ JUNKaiko1:
         ' environment setting and shows the message once.
         If 任意軸名ToolStripMenuItem.Checked And SinCount <> 0 Then
             For i = 1 To SinCount
-                If SinData(i, 18) = kfb Or Trim(SinData(i, 18)) = "" Then
+                If SinData(i, 18) = ml.kfb Or Trim(SinData(i, 18)) = "" Then
 
                 Else
                     環境設定内容ToolStripMenuItem.Checked = True
                     任意軸名ToolStripMenuItem.Checked = False
                     デフォルトToolStripMenuItem.Checked = False
-                    MessageBox.Show(ErrorMessage05, msg2, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    MessageBox.Show(ml.ErrorMessage05, ml.msg2, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Exit For
                 End If
             Next
         End If
 
         If WJuryoChk = 1 Then
-            MessageBox.Show(ErrorMessage06, msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.ErrorMessage06, ml.msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
         End If
         If Jun2TairyokuChk = True Then
-            MessageBox.Show(ErrorMessage07, msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(ml.ErrorMessage07, ml.msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
         YukaBairituChk = False
         Check2008床倍率.Checked = False
@@ -1341,29 +1342,29 @@ JUNKaiko1:
         ' data, the defaults msg17A to msg17K are loaded and the list mode is turned on.
         If DfKanaKanriCHK = KanaKanriCHK Then
         ElseIf KanaKanriCHK = True Then
-            MessageBox.Show(ErrorMessage15, msg2, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.ErrorMessage15, ml.msg2, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
         ElseIf KanaITIRAN(3, 0) = "" And KanaITIRAN(3, 1) = "" And KanaITIRAN(3, 2) = "" And _
         KanaITIRAN(3, 3) = "" And KanaITIRAN(3, 4) = "" And KanaITIRAN(3, 5) = "" And _
         KanaITIRAN(3, 6) = "" And KanaITIRAN(3, 7) = "" And KanaITIRAN(3, 8) = "" And _
         KanaITIRAN(3, 9) = "" And KanaITIRAN(3, 10) = "" Then               '金物データが無い場合
-            MessageBox.Show(ErrorMessage25, msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.ErrorMessage25, ml.msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
             KanaKanriCHK = True
-            KanaITIRAN(0, 0) = msg17A
-            KanaITIRAN(0, 1) = msg17B
-            KanaITIRAN(0, 2) = msg17C
-            KanaITIRAN(0, 3) = msg17D
-            KanaITIRAN(0, 4) = msg17E
-            KanaITIRAN(0, 5) = msg17F
-            KanaITIRAN(0, 6) = msg17G
-            KanaITIRAN(0, 7) = msg17H
-            KanaITIRAN(0, 8) = msg17I
-            KanaITIRAN(0, 9) = msg17J
-            KanaITIRAN(0, 10) = msg17K
+            KanaITIRAN(0, 0) = ml.msg17A
+            KanaITIRAN(0, 1) = ml.msg17B
+            KanaITIRAN(0, 2) = ml.msg17C
+            KanaITIRAN(0, 3) = ml.msg17D
+            KanaITIRAN(0, 4) = ml.msg17E
+            KanaITIRAN(0, 5) = ml.msg17F
+            KanaITIRAN(0, 6) = ml.msg17G
+            KanaITIRAN(0, 7) = ml.msg17H
+            KanaITIRAN(0, 8) = ml.msg17I
+            KanaITIRAN(0, 9) = ml.msg17J
+            KanaITIRAN(0, 10) = ml.msg17K
         Else
-            MessageBox.Show(ErrorMessage13_2, msg2, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.ErrorMessage13_2, ml.msg2, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
         End If
         If TyokuKaberituMensekiChk = True And MaxKaberituMenseki(1, 0) = 0 Then
-            MessageBox.Show(ErrorMessage13, msg2, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show(ml.ErrorMessage13, ml.msg2, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
 
         Panel設計概要.Visible = True
@@ -1377,23 +1378,23 @@ JUNKaiko1:
 
         If Miman900Chk = True Then
             If DFRenkabe = True Then
-                MessageBox.Show(mga13, msg2, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.mga13, ml.msg2, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
             Else
-                MessageBox.Show(mga13B, msg2, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.mga13B, ml.msg2, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
             End If
 
         Else
             If DFRenkabe = True Then
-                MessageBox.Show(mga14, msg2, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.mga14, ml.msg2, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
             Else
-                MessageBox.Show(mga15, msg2, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.mga15, ml.msg2, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
             End If
         End If
 
         '建物重量計算
         Call tky()
         If 体験版Chk = False Then
-            MessageBox.Show(ErrorMessage17, msg2, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.ErrorMessage17, ml.msg2, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
             HozonCHK = True
             stuvwxy = True
             stuuwxy = True
@@ -1410,12 +1411,12 @@ JUNKaiko1:
                 GoTo Radio11Click1
             End If
         Next i
-        MessageBox.Show(ErrorMessage11, msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
-        MessageBox.Show(ErrorMessage14, msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+        MessageBox.Show(ml.ErrorMessage11, ml.msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+        MessageBox.Show(ml.ErrorMessage14, ml.msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
         Exit Sub
 Radio11Click1:
         '高度倍率は非対象
-        MessageBox.Show(msg10, msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        MessageBox.Show(ml.msg10, ml.msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
         For i = 0 To LineCount
             ' Zeroes all 16 columns of every row with column 8 ≥ Kaidate + 2, with no upper limit
@@ -1426,8 +1427,8 @@ Radio11Click1:
                 Next j
             End If
         Next i
-        MessageBox.Show(ErrorMessage11, msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
-        MessageBox.Show(ErrorMessage14, msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+        MessageBox.Show(ml.ErrorMessage11, ml.msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+        MessageBox.Show(ml.ErrorMessage14, ml.msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
         Exit Sub
 ' Reached from any runtime error after On Error. The file number may still be open if the error
 ' came between FileOpen and FileClose. The message is skipped while SaisyoYomiChk is set, and the
@@ -1437,7 +1438,7 @@ ERRR_EXIT:
         Call FileClose(iqa)
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default        'カーソルを元に戻す
         If SaisyoYomiChk = False Then
-            MessageBox.Show(ErrorMessage09, msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(ml.ErrorMessage09, ml.msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
         iix = False
         ioj = True

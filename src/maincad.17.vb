@@ -4,6 +4,8 @@ Imports VB = Microsoft.VisualBasic
 
 Partial Public Class maincad
 	Inherits System.Windows.Forms.Form
+    Private iH2 As Integer
+    Private iW2 As Integer
 
 
     ''' <summary>
@@ -12,6 +14,7 @@ Partial Public Class maincad
     ''' keys, other keys and rejected steps return without a redraw.
     ''' </summary>
     Private Sub main_bord_KeyDown(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyEventArgs) Handles main_bord.KeyDown
+        Dim IdouKT As Boolean
         Dim dGPX, dGPY As Single
         Dim iW, iH As Integer
         Dim iSave As Double

@@ -3,7 +3,11 @@ Option Explicit On
 
 Partial Public Class maincad
 	Inherits System.Windows.Forms.Form
+    Private TSfreeFile As Integer
     Private Sub tha()
+        Dim Preaded As Boolean
+        Dim onse As Boolean
+        Dim TSxflag As Integer
 
         Dim i As Integer
         Dim j As Integer
@@ -32,7 +36,7 @@ Partial Public Class maincad
             ' shows the closing messages and may set the save flags.
             If Dir(YomiFN) = "" Then
                 Cursor.Current = System.Windows.Forms.Cursors.Default
-                MessageBox.Show(olt, ª, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                MessageBox.Show(ml.olt, ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 GoTo YoteiIn
             End If
             TSfreeFile = FreeFile()
@@ -44,7 +48,7 @@ Partial Public Class maincad
             YomiFN = RirekiName
             If Dir(YomiFN) = "" Then
                 Cursor.Current = System.Windows.Forms.Cursors.Default
-                MessageBox.Show(olt, ª, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                MessageBox.Show(ml.olt, ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 GoTo YoteiIn
             End If
             TSfreeFile = FreeFile()
@@ -56,7 +60,7 @@ Partial Public Class maincad
             YomiFN = OpenFileDialog1.FileName
             If Dir(YomiFN) = "" Then
                 Cursor.Current = System.Windows.Forms.Cursors.Default
-                MessageBox.Show(olt, ª, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                MessageBox.Show(ml.olt, ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 GoTo YoteiIn
             End If
             TSfreeFile = FreeFile()
@@ -94,9 +98,9 @@ Partial Public Class maincad
         For i = 0 To 9
             ' Text columns 0–2 are copied only when they differ from kfb. Otherwise the cell keeps
             ' its initial Nothing.
-            If cad8(300 + i * 11) <> kfb Then Sword(i, 0) = cad8(300 + i * 11)
-            If cad8(301 + i * 11) <> kfb Then Sword(i, 1) = cad8(301 + i * 11)
-            If cad8(302 + i * 11) <> kfb Then Sword(i, 2) = cad8(302 + i * 11)
+            If cad8(300 + i * 11) <> ml.kfb Then Sword(i, 0) = cad8(300 + i * 11)
+            If cad8(301 + i * 11) <> ml.kfb Then Sword(i, 1) = cad8(301 + i * 11)
+            If cad8(302 + i * 11) <> ml.kfb Then Sword(i, 2) = cad8(302 + i * 11)
             Sword(i, 3) = Val(cad8(303 + i * 11))
             Sword(i, 4) = Val(cad8(304 + i * 11))
             Sword(i, 5) = Val(cad8(305 + i * 11))
@@ -115,22 +119,22 @@ Partial Public Class maincad
             ' 100 + 260 + (1000 − 260) × 0.5 + 20 = 750. The Else branch scales all of column 9
             ' instead: 100 + 500 + 20 = 620.
             If Val(Sword(i, 7)) > 0# And Val(Sword(i, 7)) < 1# Then
-                If InStr(Sword(i, 1), omy) > 0 Then
+                If InStr(Sword(i, 1), ml.omy) > 0 Then
                     Sword(i, 11) = Val(Sword(i, 8)) _
                                  + 260 + (Val(Sword(i, 9)) - 260) _
                                  * Val(Sword(i, 7)) _
                                  + Val(Sword(i, 10))
-                ElseIf InStr(Sword(i, 1), omz) > 0 Then
+                ElseIf InStr(Sword(i, 1), ml.omz) > 0 Then
                     Sword(i, 11) = Val(Sword(i, 8)) _
                                  + 400 + (Val(Sword(i, 9)) - 400) _
                                  * Val(Sword(i, 7)) _
                                  + Val(Sword(i, 10))
-                ElseIf InStr(Sword(i, 1), ona) > 0 Then
+                ElseIf InStr(Sword(i, 1), ml.ona) > 0 Then
                     Sword(i, 11) = Val(Sword(i, 8)) _
                                  + 640 + (Val(Sword(i, 9)) - 640) _
                                  * Val(Sword(i, 7)) _
                                  + Val(Sword(i, 10))
-                ElseIf InStr(Sword(i, 1), onb) > 0 Then
+                ElseIf InStr(Sword(i, 1), ml.onb) > 0 Then
                     Sword(i, 11) = Val(Sword(i, 8)) _
                                  + 700 + (Val(Sword(i, 9)) - 700) _
                                  * Val(Sword(i, 7)) _
@@ -150,9 +154,9 @@ Partial Public Class maincad
         ' and 14100. Their factor blocks are at 13810, 14010 and 14210.
         For i = 0 To 9
 
-            If TSdata(13700 + i * 11) <> kfb Then Sword(i + 10, 0) = TSdata(13700 + i * 11)
-            If TSdata(13701 + i * 11) <> kfb Then Sword(i + 10, 1) = TSdata(13701 + i * 11)
-            If TSdata(13702 + i * 11) <> kfb Then Sword(i + 10, 2) = TSdata(13702 + i * 11)
+            If TSdata(13700 + i * 11) <> ml.kfb Then Sword(i + 10, 0) = TSdata(13700 + i * 11)
+            If TSdata(13701 + i * 11) <> ml.kfb Then Sword(i + 10, 1) = TSdata(13701 + i * 11)
+            If TSdata(13702 + i * 11) <> ml.kfb Then Sword(i + 10, 2) = TSdata(13702 + i * 11)
 
             Sword(i + 10, 3) = Val(TSdata(13703 + i * 11))
             Sword(i + 10, 4) = Val(TSdata(13704 + i * 11))
@@ -166,22 +170,22 @@ Partial Public Class maincad
             Sword(i + 10, 7) = Val(TSdata(13810 + i))
 
             If Val(Sword(i + 10, 7)) > 0# And Val(Sword(i + 10, 7)) < 1# Then
-                If InStr(Sword(i + 10, 1), omy) > 0 Then
+                If InStr(Sword(i + 10, 1), ml.omy) > 0 Then
                     Sword(i + 10, 11) = Val(Sword(i + 10, 8)) _
                     + 260 + (Val(Sword(i + 10, 9)) - 260) _
                     * Val(Sword(i + 10, 7)) _
                     + Val(Sword(i + 10, 10))
-                ElseIf InStr(Sword(i + 10, 1), omz) > 0 Then
+                ElseIf InStr(Sword(i + 10, 1), ml.omz) > 0 Then
                     Sword(i + 10, 11) = Val(Sword(i + 10, 8)) _
                     + 400 + (Val(Sword(i + 10, 9)) - 400) _
                     * Val(Sword(i + 10, 7)) _
                     + Val(Sword(i + 10, 10))
-                ElseIf InStr(Sword(i + 10, 1), ona) > 0 Then
+                ElseIf InStr(Sword(i + 10, 1), ml.ona) > 0 Then
                     Sword(i + 10, 11) = Val(Sword(i + 10, 8)) _
                     + 640 + (Val(Sword(i + 10, 9)) - 640) _
                     * Val(Sword(i + 10, 7)) _
                     + Val(Sword(i + 10, 10))
-                ElseIf InStr(Sword(i + 10, 1), onb) > 0 Then
+                ElseIf InStr(Sword(i + 10, 1), ml.onb) > 0 Then
                     Sword(i + 10, 11) = Val(Sword(i + 10, 8)) _
                     + 700 + (Val(Sword(i + 10, 9)) - 700) _
                     * Val(Sword(i + 10, 7)) _
@@ -197,9 +201,9 @@ Partial Public Class maincad
         Next
 
         For i = 0 To 9
-            If TSdata(13900 + i * 11) <> kfb Then Sword(i + 20, 0) = TSdata(13900 + i * 11)
-            If TSdata(13901 + i * 11) <> kfb Then Sword(i + 20, 1) = TSdata(13901 + i * 11)
-            If TSdata(13902 + i * 11) <> kfb Then Sword(i + 20, 2) = TSdata(13902 + i * 11)
+            If TSdata(13900 + i * 11) <> ml.kfb Then Sword(i + 20, 0) = TSdata(13900 + i * 11)
+            If TSdata(13901 + i * 11) <> ml.kfb Then Sword(i + 20, 1) = TSdata(13901 + i * 11)
+            If TSdata(13902 + i * 11) <> ml.kfb Then Sword(i + 20, 2) = TSdata(13902 + i * 11)
 
             Sword(i + 20, 3) = Val(TSdata(13903 + i * 11))
             Sword(i + 20, 4) = Val(TSdata(13904 + i * 11))
@@ -213,22 +217,22 @@ Partial Public Class maincad
             Sword(i + 20, 7) = Val(TSdata(14010 + i))
 
             If Val(Sword(i + 20, 7)) > 0# And Val(Sword(i + 20, 7)) < 1# Then
-                If InStr(Sword(i + 20, 1), omy) > 0 Then
+                If InStr(Sword(i + 20, 1), ml.omy) > 0 Then
                     Sword(i + 20, 11) = Val(Sword(i + 20, 8)) _
                     + 260 + (Val(Sword(i + 20, 9)) - 260) _
                     * Val(Sword(i + 20, 7)) _
                     + Val(Sword(i + 20, 10))
-                ElseIf InStr(Sword(i + 20, 1), omz) > 0 Then
+                ElseIf InStr(Sword(i + 20, 1), ml.omz) > 0 Then
                     Sword(i + 20, 11) = Val(Sword(i + 20, 8)) _
                     + 400 + (Val(Sword(i + 20, 9)) - 400) _
                     * Val(Sword(i + 20, 7)) _
                     + Val(Sword(i + 20, 10))
-                ElseIf InStr(Sword(i + 20, 1), ona) > 0 Then
+                ElseIf InStr(Sword(i + 20, 1), ml.ona) > 0 Then
                     Sword(i + 20, 11) = Val(Sword(i + 20, 8)) _
                     + 640 + (Val(Sword(i + 20, 9)) - 640) _
                     * Val(Sword(i + 20, 7)) _
                     + Val(Sword(i + 20, 10))
-                ElseIf InStr(Sword(i + 20, 1), onb) > 0 Then
+                ElseIf InStr(Sword(i + 20, 1), ml.onb) > 0 Then
                     Sword(i + 20, 11) = Val(Sword(i + 20, 8)) _
                     + 700 + (Val(Sword(i + 20, 9)) - 700) _
                     * Val(Sword(i + 20, 7)) _
@@ -244,9 +248,9 @@ Partial Public Class maincad
         Next
 
         For i = 0 To 9
-            If TSdata(14100 + i * 11) <> kfb Then Sword(i + 30, 0) = TSdata(14100 + i * 11)
-            If TSdata(14101 + i * 11) <> kfb Then Sword(i + 30, 1) = TSdata(14101 + i * 11)
-            If TSdata(14102 + i * 11) <> kfb Then Sword(i + 30, 2) = TSdata(14102 + i * 11)
+            If TSdata(14100 + i * 11) <> ml.kfb Then Sword(i + 30, 0) = TSdata(14100 + i * 11)
+            If TSdata(14101 + i * 11) <> ml.kfb Then Sword(i + 30, 1) = TSdata(14101 + i * 11)
+            If TSdata(14102 + i * 11) <> ml.kfb Then Sword(i + 30, 2) = TSdata(14102 + i * 11)
 
             Sword(i + 30, 3) = Val(TSdata(14103 + i * 11))
             Sword(i + 30, 4) = Val(TSdata(14104 + i * 11))
@@ -260,22 +264,22 @@ Partial Public Class maincad
             Sword(i + 30, 7) = Val(TSdata(14210 + i))
 
             If Val(Sword(i + 30, 7)) > 0# And Val(Sword(i + 30, 7)) < 1# Then
-                If InStr(Sword(i + 30, 1), omy) > 0 Then
+                If InStr(Sword(i + 30, 1), ml.omy) > 0 Then
                     Sword(i + 30, 11) = Val(Sword(i + 30, 8)) _
                     + 260 + (Val(Sword(i + 30, 9)) - 260) _
                     * Val(Sword(i + 30, 7)) _
                     + Val(Sword(i + 30, 10))
-                ElseIf InStr(Sword(i + 30, 1), omz) > 0 Then
+                ElseIf InStr(Sword(i + 30, 1), ml.omz) > 0 Then
                     Sword(i + 30, 11) = Val(Sword(i + 30, 8)) _
                     + 400 + (Val(Sword(i + 30, 9)) - 400) _
                     * Val(Sword(i + 30, 7)) _
                     + Val(Sword(i + 30, 10))
-                ElseIf InStr(Sword(i + 30, 1), ona) > 0 Then
+                ElseIf InStr(Sword(i + 30, 1), ml.ona) > 0 Then
                     Sword(i + 30, 11) = Val(Sword(i + 30, 8)) _
                     + 640 + (Val(Sword(i + 30, 9)) - 640) _
                     * Val(Sword(i + 30, 7)) _
                     + Val(Sword(i + 30, 10))
-                ElseIf InStr(Sword(i + 30, 1), onb) > 0 Then
+                ElseIf InStr(Sword(i + 30, 1), ml.onb) > 0 Then
                     Sword(i + 30, 11) = Val(Sword(i + 30, 8)) _
                     + 700 + (Val(Sword(i + 30, 9)) - 700) _
                     * Val(Sword(i + 30, 7)) _
@@ -305,8 +309,8 @@ Partial Public Class maincad
                 ' The first keyword found in column 1 wins, so the ElseIf order matters when a
                 ' text holds several. Column 13 is set only for kgt, kgu and kgv, and set to 0 in
                 ' the Else. For ond, kgs and one it keeps its earlier value.
-                If InStr(Sword(chk8, 1), kgt) <> 0 Then
-                    If InStr(Sword(chk8, 1), onc) <> 0 Then
+                If InStr(Sword(chk8, 1), ml.kgt) <> 0 Then
+                    If InStr(Sword(chk8, 1), ml.onc) <> 0 Then
                         Sword(chk8, 13) = 3
                         Sword(chk8, 14) = Sword(chk8, 14) + 3
                     Else
@@ -314,8 +318,8 @@ Partial Public Class maincad
                         Sword(chk8, 14) = Sword(chk8, 14) + 1.5
                     End If
 
-                ElseIf InStr(Sword(chk8, 1), kgu) <> 0 Then
-                    If InStr(Sword(chk8, 1), onc) <> 0 Then
+                ElseIf InStr(Sword(chk8, 1), ml.kgu) <> 0 Then
+                    If InStr(Sword(chk8, 1), ml.onc) <> 0 Then
                         Sword(chk8, 13) = 6
                         Sword(chk8, 14) = Sword(chk8, 14) + 4
                     Else
@@ -323,8 +327,8 @@ Partial Public Class maincad
                         Sword(chk8, 14) = Sword(chk8, 14) + 2
                     End If
 
-                ElseIf InStr(Sword(chk8, 1), kgv) <> 0 Then
-                    If InStr(Sword(chk8, 1), onc) <> 0 Then
+                ElseIf InStr(Sword(chk8, 1), ml.kgv) <> 0 Then
+                    If InStr(Sword(chk8, 1), ml.onc) <> 0 Then
                         Sword(chk8, 13) = 9
                         Sword(chk8, 14) = Sword(chk8, 14) + 5
                     Else
@@ -332,30 +336,30 @@ Partial Public Class maincad
                         Sword(chk8, 14) = Sword(chk8, 14) + 3
                     End If
 
-                ElseIf InStr(Sword(chk8, 1), ond) <> 0 Then
-                    If InStr(Sword(chk8, 1), onc) <> 0 Then
+                ElseIf InStr(Sword(chk8, 1), ml.ond) <> 0 Then
+                    If InStr(Sword(chk8, 1), ml.onc) <> 0 Then
                         Sword(chk8, 14) = Sword(chk8, 14) + 2
                     Else
                         Sword(chk8, 14) = Sword(chk8, 14) + 1
                     End If
 
-                ElseIf InStr(Sword(chk8, 1), kgs) <> 0 Then
+                ElseIf InStr(Sword(chk8, 1), ml.kgs) <> 0 Then
 
-                    If InStr(Sword(chk8, 1), onc) <> 0 Then
+                    If InStr(Sword(chk8, 1), ml.onc) <> 0 Then
                         Sword(chk8, 14) = Sword(chk8, 14) + 2
                     Else
                         Sword(chk8, 14) = Sword(chk8, 14) + 1
                     End If
 
-                ElseIf InStr(Sword(chk8, 1), one) <> 0 Then
+                ElseIf InStr(Sword(chk8, 1), ml.one) <> 0 Then
                     Sword(chk8, 14) = Sword(chk8, 14) + 1
 
                 Else
                     Sword(chk8, 13) = 0
                 End If
 
-                If InStr(Sword(chk8, 1), mwa) <> 0 Then
-                    If InStr(Sword(chk8, 1), onf) <> 0 Or InStr(Sword(chk8, 1), ong) <> 0 Then
+                If InStr(Sword(chk8, 1), ml.mwa) <> 0 Then
+                    If InStr(Sword(chk8, 1), ml.onf) <> 0 Or InStr(Sword(chk8, 1), ml.ong) <> 0 Then
                         Sword(chk8, 14) = Sword(chk8, 14) + 1.5
                     Else
                         Sword(chk8, 14) = Sword(chk8, 14) + 0.5
@@ -366,10 +370,10 @@ Partial Public Class maincad
                 ' under TSdataChk2 are not exclusive, so a text matching two keywords adds both
                 ' amounts.
                 For j = 0 To 1
-                    If InStr(Sword(chk8, j * 2), onh) <> 0 Then
+                    If InStr(Sword(chk8, j * 2), ml.onh) <> 0 Then
                         Sword(chk8, 14) = Sword(chk8, 14) + 0.5
-                    ElseIf InStr(Sword(chk8, j * 2), njo) <> 0 Then
-                        If InStr(Sword(chk8, j * 2), oni) <> 0 Then
+                    ElseIf InStr(Sword(chk8, j * 2), ml.njo) <> 0 Then
+                        If InStr(Sword(chk8, j * 2), ml.oni) <> 0 Then
                             Sword(chk8, 14) = Sword(chk8, 14) + 0.5
                         Else
                             Sword(chk8, 14) = Sword(chk8, 14) + 2.5
@@ -377,8 +381,8 @@ Partial Public Class maincad
                     End If
 
                     If TSdataChk1 = 1 Then
-                        If InStr(Sword(chk8, j * 2), onj) <> 0 Then
-                            If InStr(Sword(chk8, j * 2), oni) <> 0 Then
+                        If InStr(Sword(chk8, j * 2), ml.onj) <> 0 Then
+                            If InStr(Sword(chk8, j * 2), ml.oni) <> 0 Then
                                 Sword(chk8, 14) = Sword(chk8, 14) + 0.5
                             Else
                                 Sword(chk8, 14) = Sword(chk8, 14) + 1.0
@@ -387,43 +391,43 @@ Partial Public Class maincad
                     End If
 
                     If TSdataChk2 = 1 Then
-                        If InStr(Sword(chk8, j * 2), onk) <> 0 Then
-                            If InStr(Sword(chk8, j * 2), oni) <> 0 Then
+                        If InStr(Sword(chk8, j * 2), ml.onk) <> 0 Then
+                            If InStr(Sword(chk8, j * 2), ml.oni) <> 0 Then
                                 Sword(chk8, 14) = Sword(chk8, 14) + 0.5
                             Else
                                 Sword(chk8, 14) = Sword(chk8, 14) + 2.5
                             End If
                         End If
-                        If InStr(Sword(chk8, j * 2), nka) <> 0 Then
-                            If InStr(Sword(chk8, j * 2), oni) <> 0 Then
+                        If InStr(Sword(chk8, j * 2), ml.nka) <> 0 Then
+                            If InStr(Sword(chk8, j * 2), ml.oni) <> 0 Then
                                 Sword(chk8, 14) = Sword(chk8, 14) + 0.5
                             Else
                                 Sword(chk8, 14) = Sword(chk8, 14) + 2.0
                             End If
                         End If
-                        If InStr(Sword(chk8, j * 2), onl) <> 0 Then
-                            If InStr(Sword(chk8, j * 2), oni) <> 0 Then
+                        If InStr(Sword(chk8, j * 2), ml.onl) <> 0 Then
+                            If InStr(Sword(chk8, j * 2), ml.oni) <> 0 Then
                                 Sword(chk8, 14) = Sword(chk8, 14) + 0.5
                             Else
                                 Sword(chk8, 14) = Sword(chk8, 14) + 2.0
                             End If
                         End If
-                        If InStr(Sword(chk8, j * 2), onm) <> 0 Then
-                            If InStr(Sword(chk8, j * 2), oni) <> 0 Then
+                        If InStr(Sword(chk8, j * 2), ml.onm) <> 0 Then
+                            If InStr(Sword(chk8, j * 2), ml.oni) <> 0 Then
                                 Sword(chk8, 14) = Sword(chk8, 14) + 0.5
                             Else
                                 Sword(chk8, 14) = Sword(chk8, 14) + 1.5
                             End If
                         End If
-                        If InStr(Sword(chk8, j * 2), nkn) <> 0 Then
-                            If InStr(Sword(chk8, j * 2), oni) <> 0 Then
+                        If InStr(Sword(chk8, j * 2), ml.nkn) <> 0 Then
+                            If InStr(Sword(chk8, j * 2), ml.oni) <> 0 Then
                                 Sword(chk8, 14) = Sword(chk8, 14) + 0.5
                             Else
                                 Sword(chk8, 14) = Sword(chk8, 14) + 1.0
                             End If
                         End If
-                        If InStr(Sword(chk8, j * 2), nkl) <> 0 Then
-                            If InStr(Sword(chk8, j * 2), oni) <> 0 Then
+                        If InStr(Sword(chk8, j * 2), ml.nkl) <> 0 Then
+                            If InStr(Sword(chk8, j * 2), ml.oni) <> 0 Then
                                 Sword(chk8, 14) = Sword(chk8, 14) + 0.5
                             Else
                                 Sword(chk8, 14) = Sword(chk8, 14) + 1.0
@@ -445,8 +449,8 @@ Partial Public Class maincad
 
                 Sword(chk8, 12) = cad8(440 + chk8)
 
-                If InStr(Sword(chk8, 1), kgt) <> 0 Then
-                    If InStr(Sword(chk8, 1), onc) <> 0 Then
+                If InStr(Sword(chk8, 1), ml.kgt) <> 0 Then
+                    If InStr(Sword(chk8, 1), ml.onc) <> 0 Then
                         Sword(chk8, 13) = 3
                         Sword(chk8, 14) = Sword(chk8, 14) + 3
                     Else
@@ -454,8 +458,8 @@ Partial Public Class maincad
                         Sword(chk8, 14) = Sword(chk8, 14) + 1.5
                     End If
 
-                ElseIf InStr(Sword(chk8, 1), kgu) <> 0 Then
-                    If InStr(Sword(chk8, 1), onc) <> 0 Then
+                ElseIf InStr(Sword(chk8, 1), ml.kgu) <> 0 Then
+                    If InStr(Sword(chk8, 1), ml.onc) <> 0 Then
                         Sword(chk8, 13) = 6
                         Sword(chk8, 14) = Sword(chk8, 14) + 4
                     Else
@@ -463,8 +467,8 @@ Partial Public Class maincad
                         Sword(chk8, 14) = Sword(chk8, 14) + 2
                     End If
 
-                ElseIf InStr(Sword(chk8, 1), kgv) <> 0 Then
-                    If InStr(Sword(chk8, 1), onc) <> 0 Then
+                ElseIf InStr(Sword(chk8, 1), ml.kgv) <> 0 Then
+                    If InStr(Sword(chk8, 1), ml.onc) <> 0 Then
                         Sword(chk8, 13) = 9
                         Sword(chk8, 14) = Sword(chk8, 14) + 5
                     Else
@@ -472,16 +476,16 @@ Partial Public Class maincad
                         Sword(chk8, 14) = Sword(chk8, 14) + 3
                     End If
 
-                ElseIf InStr(Sword(chk8, 1), ond) <> 0 Then
-                    If InStr(Sword(chk8, 1), onc) <> 0 Then
+                ElseIf InStr(Sword(chk8, 1), ml.ond) <> 0 Then
+                    If InStr(Sword(chk8, 1), ml.onc) <> 0 Then
                         Sword(chk8, 14) = Sword(chk8, 14) + 2
                     Else
                         Sword(chk8, 14) = Sword(chk8, 14) + 1
                     End If
 
-                ElseIf InStr(Sword(chk8, 1), kgs) <> 0 Then
+                ElseIf InStr(Sword(chk8, 1), ml.kgs) <> 0 Then
 
-                    If InStr(Sword(chk8, 1), onc) <> 0 Then
+                    If InStr(Sword(chk8, 1), ml.onc) <> 0 Then
                         Sword(chk8, 14) = Sword(chk8, 14) + 2
                     Else
                         Sword(chk8, 14) = Sword(chk8, 14) + 1
@@ -490,8 +494,8 @@ Partial Public Class maincad
                     Sword(chk8, 13) = 0
                 End If
 
-                If InStr(Sword(chk8, 1), mwa) <> 0 Then
-                    If InStr(Sword(chk8, 1), onf) <> 0 Or InStr(Sword(chk8, 1), ong) <> 0 Then
+                If InStr(Sword(chk8, 1), ml.mwa) <> 0 Then
+                    If InStr(Sword(chk8, 1), ml.onf) <> 0 Or InStr(Sword(chk8, 1), ml.ong) <> 0 Then
                         Sword(chk8, 14) = Sword(chk8, 14) + 1.5
                     Else
                         Sword(chk8, 14) = Sword(chk8, 14) + 0.5
@@ -499,10 +503,10 @@ Partial Public Class maincad
                 End If
 
                 For j = 0 To 1
-                    If InStr(Sword(chk8, j * 2), onh) <> 0 Then
+                    If InStr(Sword(chk8, j * 2), ml.onh) <> 0 Then
                         Sword(chk8, 14) = Sword(chk8, 14) + 0.5
-                    ElseIf InStr(Sword(chk8, j * 2), njo) <> 0 Then
-                        If InStr(Sword(chk8, j * 2), oni) <> 0 Then
+                    ElseIf InStr(Sword(chk8, j * 2), ml.njo) <> 0 Then
+                        If InStr(Sword(chk8, j * 2), ml.oni) <> 0 Then
                             Sword(chk8, 14) = Sword(chk8, 14) + 0.5
                         Else
                             Sword(chk8, 14) = Sword(chk8, 14) + 2.5
@@ -511,8 +515,8 @@ Partial Public Class maincad
                     End If
 
                     If TSdataChk1 = 1 Then
-                        If InStr(Sword(chk8, j * 2), nkk) <> 0 Then
-                            If InStr(Sword(chk8, j * 2), oni) <> 0 Then
+                        If InStr(Sword(chk8, j * 2), ml.nkk) <> 0 Then
+                            If InStr(Sword(chk8, j * 2), ml.oni) <> 0 Then
                                 Sword(chk8, 14) = Sword(chk8, 14) + 0.5
                             Else
                                 Sword(chk8, 14) = Sword(chk8, 14) + 1.0
@@ -521,43 +525,43 @@ Partial Public Class maincad
                     End If
 
                     If TSdataChk2 = 1 Then
-                        If InStr(Sword(chk8, j * 2), nka) <> 0 Or InStr(Sword(chk8, j * 2), onn) <> 0 Then
-                            If InStr(Sword(chk8, j * 2), oni) <> 0 Then
+                        If InStr(Sword(chk8, j * 2), ml.nka) <> 0 Or InStr(Sword(chk8, j * 2), ml.onn) <> 0 Then
+                            If InStr(Sword(chk8, j * 2), ml.oni) <> 0 Then
                                 Sword(chk8, 14) = Sword(chk8, 14) + 0.5
                             Else
                                 Sword(chk8, 14) = Sword(chk8, 14) + 2.0
                             End If
                         End If
-                        If InStr(Sword(chk8, j * 2), njw) <> 0 Then
-                            If InStr(Sword(chk8, j * 2), oni) <> 0 Then
+                        If InStr(Sword(chk8, j * 2), ml.njw) <> 0 Then
+                            If InStr(Sword(chk8, j * 2), ml.oni) <> 0 Then
                                 Sword(chk8, 14) = Sword(chk8, 14) + 0.5
                             Else
                                 Sword(chk8, 14) = Sword(chk8, 14) + 2.5
                             End If
                         End If
-                        If InStr(Sword(chk8, j * 2), onl) <> 0 Then
-                            If InStr(Sword(chk8, j * 2), oni) <> 0 Then
+                        If InStr(Sword(chk8, j * 2), ml.onl) <> 0 Then
+                            If InStr(Sword(chk8, j * 2), ml.oni) <> 0 Then
                                 Sword(chk8, 14) = Sword(chk8, 14) + 0.5
                             Else
                                 Sword(chk8, 14) = Sword(chk8, 14) + 2.0
                             End If
                         End If
-                        If InStr(Sword(chk8, j * 2), onm) <> 0 Then
-                            If InStr(Sword(chk8, j * 2), oni) <> 0 Then
+                        If InStr(Sword(chk8, j * 2), ml.onm) <> 0 Then
+                            If InStr(Sword(chk8, j * 2), ml.oni) <> 0 Then
                                 Sword(chk8, 14) = Sword(chk8, 14) + 0.5
                             Else
                                 Sword(chk8, 14) = Sword(chk8, 14) + 1.5
                             End If
                         End If
-                        If InStr(Sword(chk8, j * 2), ono) <> 0 Then
-                            If InStr(Sword(chk8, j * 2), oni) <> 0 Then
+                        If InStr(Sword(chk8, j * 2), ml.ono) <> 0 Then
+                            If InStr(Sword(chk8, j * 2), ml.oni) <> 0 Then
                                 Sword(chk8, 14) = Sword(chk8, 14) + 0.5
                             Else
                                 Sword(chk8, 14) = Sword(chk8, 14) + 1.0
                             End If
                         End If
-                        If InStr(Sword(chk8, j * 2), nkl) <> 0 Then
-                            If InStr(Sword(chk8, j * 2), oni) <> 0 Then
+                        If InStr(Sword(chk8, j * 2), ml.nkl) <> 0 Then
+                            If InStr(Sword(chk8, j * 2), ml.oni) <> 0 Then
                                 Sword(chk8, 14) = Sword(chk8, 14) + 0.5
                             Else
                                 Sword(chk8, 14) = Sword(chk8, 14) + 1.0
@@ -574,7 +578,7 @@ Partial Public Class maincad
 
         ' Yes keeps each brace's ratio from Sword column 14. No recomputes it from the stored
         ' column 14 divided by 1.96.
-        If MessageBox.Show(onp, tra, _
+        If MessageBox.Show(ml.onp, ml.tra, _
                    MessageBoxButtons.YesNo, MessageBoxIcon.Question, _
                    MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
             chkQP = False
@@ -725,7 +729,7 @@ Partial Public Class maincad
             SinGenten = Val(TSdata(35322))
 
             ' Any value other than mxc or kjj leaves the three menu items as they are.
-            If TSdata(35325) = mxc Or TSdata(35325) = kjj Then
+            If TSdata(35325) = ml.mxc Or TSdata(35325) = ml.kjj Then
                 任意軸名ToolStripMenuItem.Checked = TSdata(35325)
                 If 任意軸名ToolStripMenuItem.Checked = True Then
                     環境設定内容ToolStripMenuItem.Checked = False
@@ -770,9 +774,9 @@ Partial Public Class maincad
         Next
 
         If FormNameChk = False Then
-            Me.Text = nps & Me.Komoku(0)
+            Me.Text = ml.nps & Me.Komoku(0)
         Else
-            Me.Text = nps & FileName
+            Me.Text = ml.nps & FileName
         End If
 
         Text工事名称.Text = Komoku(0)
@@ -879,7 +883,7 @@ Partial Public Class maincad
         GoTo YoteiIn
 
 YoteiWaru:
-        MessageBox.Show(onq, onr, _
+        MessageBox.Show(ml.onq, ml.onr, _
                   MessageBoxButtons.OK, MessageBoxIcon.Information)
 
 ' Reached after a normal load, after the short-line message, and when the file was not found.
@@ -887,8 +891,8 @@ YoteiIn:
         ' When 体験版Chk is False, HozonCHK and the six flags cleared above are set back to True.
         If 体験版Chk = False Then
 
-            MessageBox.Show(npr, _
-               ғ, MessageBoxButtons.OK, MessageBoxIcon.Information, _
+            MessageBox.Show(ml.npr, _
+               ml.ғ, MessageBoxButtons.OK, MessageBoxIcon.Information, _
                MessageBoxDefaultButton.Button1)
             HozonCHK = True
 
@@ -903,11 +907,11 @@ YoteiIn:
         ' Cleared so the calculation has to run again after a load.
         TaisinTaihuKeisanChk = False
 
-        MessageBox.Show(ons, ª, _
+        MessageBox.Show(ml.ons, ml.ª, _
             MessageBoxButtons.OK, MessageBoxIcon.Exclamation, _
             MessageBoxDefaultButton.Button1)
 
-        MessageBox.Show(ont, ª, _
+        MessageBox.Show(ml.ont, ml.ª, _
             MessageBoxButtons.OK, MessageBoxIcon.Exclamation, _
             MessageBoxDefaultButton.Button1)
 
@@ -919,7 +923,7 @@ Err0:
         FileClose(TSfreeFile)
         Cursor.Current = System.Windows.Forms.Cursors.Default
         If SaisyoYomiChk = False Then
-            MessageBox.Show(onu, ª, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(ml.onu, ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
         Preaded = False
         onse = True

@@ -2,6 +2,10 @@ Imports Microsoft.VisualBasic.CompilerServices
 
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
+    Private ile As Single
+    Private ilf As Single
+    Private iky As Single
+    Private ikz As Single
 
     ''' <summary>
     ''' Writes the eccentricity section of the check sheet for floor ilt into file iqa. ikw is the

@@ -3,6 +3,11 @@ Option Explicit On
 Imports VB = Microsoft.VisualBasic
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
+    Private ikw As Single
+    Private ikv As Single
+    Private ilt As Integer
+    Private ilc As Integer
+    Private ilg As Single
 
     ''' <summary>
     ''' Draws the wall balance sheet for storey ilt (1 to 3) into the file open on iqa. It starts at

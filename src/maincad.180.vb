@@ -2,6 +2,8 @@ Partial Public Class maincad
     Inherits Form
 
     Private Sub tma()
+        Dim Mojisize As Integer
+        Dim FA As Single
         Dim sv As Integer = 0
         Dim sx As Integer = 0
         Dim slc As Single

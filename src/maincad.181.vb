@@ -1,5 +1,7 @@
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
+    Private ild As Single
+    Private ikx As Single
 
     ''' <summary>
     ''' Writes the results table as DXF text and line entities. ikv is the table's left edge; ikw is

@@ -1,5 +1,7 @@
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
+    Private iox As Integer
+    Private iow As Boolean
 
     '移動
     Private Sub tml()

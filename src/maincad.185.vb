@@ -1,5 +1,6 @@
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
+    Private iob As Graphics
 
     '壁の変更（ｲ,ﾛ,ﾖ）
     Private Sub sub_bord_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles sub_bord.MouseUp

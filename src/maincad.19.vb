@@ -1,5 +1,17 @@
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
+    Private ptBc4 As Point
+    Private kabe_data(4, 4) As Object
+    Private CadHeight As Integer
+    Private CadWidth As Integer
+    Private Long_start As Single
+    Private Short_start As Single
+    Private ptBc5 As Point
+    Private ptBc6 As Point
+    Private CadDataKariX(1) As Object
+    Private CadDataKariY(1) As Single
+    Private CadDataX As Integer
+    Private wmax As Integer
 
     '**********************************************************************************
     '                       ホイールボタンの処理

@@ -6,14 +6,14 @@ Partial Public Class maincad
         Dim menseki As Double = 0
         ' Leaves every field unchanged when this selection is active.
         If ma.mh.TaiyoPsentakuNo = 4 Then
-            MessageBox.Show(MSG(501), MSG(25), System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Information, System.Windows.Forms.MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.MSG501(), ml.MSG25(), System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Information, System.Windows.Forms.MessageBoxDefaultButton.Button1)
             Exit Sub
         End If
         ' Any other Kaidate value leaves kai at 0, so index 0 of the stored areas is read.
         If ma.mh.Kaidate = 2 Then
             kai = 2
             If ma.mh.重太陽Ｐ面積(kai) = 0 Then
-                MessageBox.Show(MSG(502), MSG(25), System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Information)
+                MessageBox.Show(ml.MSG502(), ml.MSG25(), System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Information)
                 Text太陽Ｐ面積2.Text = ""
                 Text太陽Ｐ重量2.Text = ""
                 Label屋根重量2.Text = ""
@@ -28,7 +28,7 @@ Partial Public Class maincad
         ElseIf ma.mh.Kaidate = 1 Then
             kai = 1
             If ma.mh.重太陽Ｐ面積(kai) = 0 Then
-                MessageBox.Show(MSG(503), MSG(25), System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Information)
+                MessageBox.Show(ml.MSG503(), ml.MSG25(), System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Information)
                 Text太陽Ｐ面積2.Text = ""
                 Text太陽Ｐ重量2.Text = ""
                 Label屋根重量2.Text = ""
@@ -41,12 +41,12 @@ Partial Public Class maincad
             End If
         End If
         ' The message is shown before the area is read and displayed.
-        MessageBox.Show(MSG(504), MSG(25), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+        MessageBox.Show(ml.MSG504(), ml.MSG25(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
         menseki = ma.mh.重太陽Ｐ面積(kai)
         ' Rounds up to two decimals unless the part beyond them is under 0.001, e.g. 12.341 gives
         ' 1234.1 + 0.9 = 1235.0, so 12.35, while 12.3405 gives 1234.95, so 12.34.
         menseki = Fix((menseki * 100) + 0.9) / 100
-        Text太陽Ｐ面積2.Text = Format(menseki, FMT)
+        Text太陽Ｐ面積2.Text = Format(menseki, ml.FMT)
         Label屋根重量2.Text = ""
         Text屋根重量2.Text = ""
         Text屋根採用重量2.Text = ""
@@ -96,7 +96,7 @@ Partial Public Class maincad
         menseki = Val(Text太陽Ｐ荷重2.Text)
         menseki = menseki * Val(Text太陽Ｐ面積2.Text)
         menseki = Fix((menseki * 100) + 0.9) / 100
-        Text太陽Ｐ重量2.Text = Format(menseki, FMT)
+        Text太陽Ｐ重量2.Text = Format(menseki, ml.FMT)
         Label屋根重量2.Text = ""
         Text屋根重量2.Text = ""
         Text屋根採用重量2.Text = ""
@@ -144,13 +144,13 @@ Partial Public Class maincad
             Next
         Next j
         If ma.mh.重小屋裏面積(ma.mh.Kaidate + 1) = 0 Then
-            MessageBox.Show(MSG(505), MSG(25), System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Information)
+            MessageBox.Show(ml.MSG505(), ml.MSG25(), System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Information)
             Text小屋裏面積1.Text = ""
         Else
-            MessageBox.Show(MSG(506), MSG(25), System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Information)
+            MessageBox.Show(ml.MSG506(), ml.MSG25(), System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Information)
             mensekib = ma.mh.重小屋裏面積(ma.mh.Kaidate + 1)
             mensekib = Fix((mensekib * 100) + 0.9) / 100
-            Text小屋裏面積1.Text = Format(mensekib, FMT)
+            Text小屋裏面積1.Text = Format(mensekib, ml.FMT)
         End If
         Text小屋裏重量1.Text = ""
         Text小屋裏地震時重量1.Text = ""
@@ -248,7 +248,7 @@ W1000:
         ' units down by a million, e.g. a 3000 by 4000 rectangle sums to 24,000,000, giving 12.00.
         mensekib = mensekib / (1000 * 1000 * 2)
         mensekib = Fix((mensekib * 100) + 0.9) / 100
-        Text小屋裏面積1.Text = Format(mensekib, FMT)
+        Text小屋裏面積1.Text = Format(mensekib, ml.FMT)
         Text小屋裏重量1.Text = ""
         Text小屋裏地震時重量1.Text = ""
         Label屋根重量1.Text = ""

@@ -34,7 +34,7 @@ Partial Public Class maincad
         Next kx
         ' A zero stored total blanks the floor 3 area and all its weights.
         If 重床面積(1) = 0 Then
-            MessageBox.Show(obu, ғ, _
+            MessageBox.Show(ml.obu, ml.ғ, _
                             MessageBoxButtons.OK, _
                             MessageBoxIcon.Information)
             Me.Text床面積3.Text = ""
@@ -42,18 +42,18 @@ Partial Public Class maincad
             Me.Text床地震時重量3.Text = ""
             Me.Text床採用重量3.Text = ""
         Else
-            MessageBox.Show(obv, ғ, _
+            MessageBox.Show(ml.obv, ml.ғ, _
                             MessageBoxButtons.OK, _
                             MessageBoxIcon.Information)
             面積計 = 重床面積(1)
             面積計 = Fix(面積計 * 100 + 0.9) / 100
             ' Fix(x * 100 + 0.9) / 100 rounds up to two decimals unless the excess is under 0.001:
             ' 12.341 gives 12.35, but 12.3405 gives 12.34.
-            Me.Text床面積3.Text = Format(面積計, kfa)
+            Me.Text床面積3.Text = Format(面積計, ml.kfa)
             If Kaidate = 2 Then
-                Me.Textベタ基礎面.Text = Format(面積計, kfa)
+                Me.Textベタ基礎面.Text = Format(面積計, ml.kfa)
             End If
-            Me.Text地耐力床面1.Text = Format(面積計, kfa)
+            Me.Text地耐力床面1.Text = Format(面積計, ml.kfa)
         End If
 
         ' The area has changed, so every weight derived from it is cleared until recalculated.
@@ -79,7 +79,7 @@ Partial Public Class maincad
         Exit Sub
 
 lbl_flg:
-        MessageBox.Show(obw, ғ, _
+        MessageBox.Show(ml.obw, ml.ғ, _
                         MessageBoxButtons.OK, _
                         MessageBoxIcon.Information, _
                         MessageBoxDefaultButton.Button1)
@@ -162,10 +162,10 @@ lbl_flg:
         面積計 = Fix(面積計 * 100 + 0.9) / 100
         ' The sum was divided by 2000000: 2 for the shoelace doubling and 1,000,000 for the
         ' coordinate scale. A 1000 by 1000 square sums to 2,000,000 and shows 1.00.
-        Me.Text床面積3.Text = Format(面積計, kfa)
+        Me.Text床面積3.Text = Format(面積計, ml.kfa)
         If Kaidate = 2 Then
-            Me.Textベタ基礎面.Text = Format(面積計, kfa)
-            Me.Text地耐力床面1.Text = Format(面積計, kfa)
+            Me.Textベタ基礎面.Text = Format(面積計, ml.kfa)
+            Me.Text地耐力床面1.Text = Format(面積計, ml.kfa)
             Me.Textベタ基礎重.Text = ""
             Me.Textベタ基礎合計重量.Text = ""
             Me.Textベタ基礎採用重量.Text = ""
@@ -209,9 +209,9 @@ lbl_flg:
                         Val(Text床面積1.Text)
 
             床仕上値 = Fix(床仕上値 * 100 + 0.9) / 100
-            Text床重量1.Text = Format(床仕上値, kfa)
+            Text床重量1.Text = Format(床仕上値, ml.kfa)
             ' The adopted weight is always set to the normal weight, not the seismic one.
-            Me.Text床採用重量1.Text = Format(床仕上値, kfa)
+            Me.Text床採用重量1.Text = Format(床仕上値, ml.kfa)
 
             ' The highlight is removed only for a positive result, so a zero weight, e.g. from an
             ' empty area field, keeps the group marked as pending.
@@ -227,7 +227,7 @@ lbl_flg:
                         Val(Text床面積1.Text)
 
             床仕上値 = Fix(床仕上値 * 100 + 0.9) / 100
-            Me.Text床地震時重量1.Text = Format(床仕上値, kfa)
+            Me.Text床地震時重量1.Text = Format(床仕上値, ml.kfa)
         Else
 
             床仕上値 = (Val(Text床仕上重量11.Text) + _
@@ -248,8 +248,8 @@ lbl_flg:
                 小屋床値 = Fix(小屋床値 * 100 + 0.9) / 100
             End If
 
-            Text床重量1.Text = Format(床仕上値 + 小屋床値, kfa)
-            Me.Text床採用重量1.Text = Format(床仕上値 + 小屋床値, kfa)
+            Text床重量1.Text = Format(床仕上値 + 小屋床値, ml.kfa)
+            Me.Text床採用重量1.Text = Format(床仕上値 + 小屋床値, ml.kfa)
 
             If 床仕上値 > 0 Then
                 Me.Group床重量1.BackColor = _
@@ -272,7 +272,7 @@ lbl_flg:
                 小屋床値 = Fix(小屋床値 * 100 + 0.9) / 100
             End If
 
-            Me.Text床地震時重量1.Text = Format(床仕上値 + 小屋床値, kfa)
+            Me.Text床地震時重量1.Text = Format(床仕上値 + 小屋床値, ml.kfa)
         End If
 
         ' toi and tnj run only after both the normal and the seismic weight fields have been
@@ -308,8 +308,8 @@ lbl_flg:
                         Val(Text床面積2.Text)
 
             床仕上値 = Fix(床仕上値 * 100 + 0.9) / 100
-            Me.Text床重量2.Text = Format(床仕上値, kfa)
-            Me.Text床採用重量2.Text = Format(床仕上値, kfa)
+            Me.Text床重量2.Text = Format(床仕上値, ml.kfa)
+            Me.Text床採用重量2.Text = Format(床仕上値, ml.kfa)
 
             If 床仕上値 > 0 Then
                 Me.Group床重量2.BackColor = _
@@ -323,7 +323,7 @@ lbl_flg:
                         Val(Text床面積2.Text)
 
             床仕上値 = Fix(床仕上値 * 100 + 0.9) / 100
-            Me.Text床地震時重量2.Text = Format(床仕上値, kfa)
+            Me.Text床地震時重量2.Text = Format(床仕上値, ml.kfa)
         Else
 
             床仕上値 = (Val(Text床仕上重量21.Text) + _
@@ -333,8 +333,8 @@ lbl_flg:
                         Val(Text床面積2.Text)
 
             床仕上値 = Fix(床仕上値 * 100 + 0.9) / 100
-            Text床重量2.Text = Format(床仕上値, kfa)
-            Me.Text床採用重量2.Text = Format(床仕上値, kfa)
+            Text床重量2.Text = Format(床仕上値, ml.kfa)
+            Me.Text床採用重量2.Text = Format(床仕上値, ml.kfa)
 
 
             If 床仕上値 > 0 Then
@@ -347,7 +347,7 @@ lbl_flg:
                         Val(Text床仕上重量23.Text) + _
                         Val(Text床地震時積載荷重2.Text)) * Val(Text床面積2.Text)
             床仕上値 = Fix(床仕上値 * 100 + 0.9) / 100
-            Text床地震時重量2.Text = Format(床仕上値, kfa)
+            Text床地震時重量2.Text = Format(床仕上値, ml.kfa)
         End If
 
 
@@ -380,9 +380,9 @@ lbl_flg:
 
         床仕上値 = Fix(床仕上値 * 100 + 0.9) / 100
         小屋床値 = Fix(小屋床値 * 100 + 0.9) / 100
-        Me.Text床重量3.Text = Format(床仕上値, kfa)
+        Me.Text床重量3.Text = Format(床仕上値, ml.kfa)
 
-        Me.Text床採用重量3.Text = Format(床仕上値, kfa)
+        Me.Text床採用重量3.Text = Format(床仕上値, ml.kfa)
 
         If 床仕上値 > 0 Then
             Me.Group床重量3.BackColor = _
@@ -397,7 +397,7 @@ lbl_flg:
 
         床仕上値 = Fix(床仕上値 * 100 + 0.9) / 100
         小屋床値 = Fix(小屋床値 * 100 + 0.9) / 100
-        Me.Text床地震時重量3.Text = Format(床仕上値, kfa)
+        Me.Text床地震時重量3.Text = Format(床仕上値, ml.kfa)
 
         toi()
         tnj()
@@ -462,7 +462,7 @@ lbl_flg:
         ' The stored total follows the same p98: 3 reads 重ＢＡＬ面積(2), 2 reads 重ＢＡＬ面積(1).
         If p98 = 3 Then
             If 重ＢＡＬ面積(2) = 0 Then
-                MessageBox.Show(obq, ғ, _
+                MessageBox.Show(ml.obq, ml.ғ, _
                                 MessageBoxButtons.OK, _
                                 MessageBoxIcon.Information)
                 Me.Textバル面積1.Text = ""
@@ -470,17 +470,17 @@ lbl_flg:
                 Me.Textバル地震時重量1.Text = ""
                 Me.Textバル採用重量1.Text = ""
             Else
-                MessageBox.Show(obr, ғ, _
+                MessageBox.Show(ml.obr, ml.ғ, _
                                 MessageBoxButtons.OK, _
                                 MessageBoxIcon.Information)
                 面積計 = 重ＢＡＬ面積(2)
                 面積計 = Fix(面積計 * 100 + 0.9) / 100
-                Me.Textバル面積1.Text = Format(面積計, kfa)
+                Me.Textバル面積1.Text = Format(面積計, ml.kfa)
             End If
 
         ElseIf p98 = 2 Then
             If 重ＢＡＬ面積(1) = 0 Then
-                MessageBox.Show(obs, ғ, _
+                MessageBox.Show(ml.obs, ml.ғ, _
                                 MessageBoxButtons.OK, _
                                 MessageBoxIcon.Information)
                 Me.Textバル面積1.Text = ""
@@ -488,12 +488,12 @@ lbl_flg:
                 Me.Textバル地震時重量1.Text = ""
                 Me.Textバル採用重量1.Text = ""
             Else
-                MessageBox.Show(obt, ғ, _
+                MessageBox.Show(ml.obt, ml.ғ, _
                                 MessageBoxButtons.OK, _
                                 MessageBoxIcon.Information)
                 面積計 = 重ＢＡＬ面積(1)
                 面積計 = Fix(面積計 * 100 + 0.9) / 100
-                Me.Textバル面積1.Text = Format(面積計, kfa)
+                Me.Textバル面積1.Text = Format(面積計, ml.kfa)
             End If
         End If
 
@@ -574,7 +574,7 @@ lbl_flg:
         Next kx
         面積計 = 面積計 / 2000000
         面積計 = Fix(面積計 * 100 + 0.9) / 100
-        Me.Textバル面積1.Text = Format(面積計, kfa)
+        Me.Textバル面積1.Text = Format(面積計, ml.kfa)
         Me.Textバル重量1.Text = ""
         Me.Textバル地震時重量1.Text = ""
         Me.Textバル採用重量1.Text = ""

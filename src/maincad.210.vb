@@ -1,5 +1,8 @@
 Partial Public Class maincad
     Inherits Form
+    Private 荷重確認用壁面 As Integer
+    Private ベタ面積NO As Integer
+    Private 凡例用基礎伏図連番 As Single
 
     Public Sub 平面図凡例作図(ByVal g As Graphics)
         Dim m1(1), m2(1) As Object

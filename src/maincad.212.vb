@@ -1,5 +1,8 @@
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
+    Private ページ数table As Integer
+    Private ページ数 As Integer
+    Private LogZoom As Single
 
     ''' <summary>
     ''' Draws one floor of the plan in three layers. First come the outlines and labels of the
@@ -9,6 +12,9 @@ Partial Public Class maincad
     ''' so they must be set before the call.
     ''' </summary>
     Public Sub 一般床作図(ByVal g As Graphics)
+        Dim w1(3, 1) As Single
+        Dim WW1(3) As Object
+        Dim WW2(3) As Object
 
         Dim Pen1 As New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim B1 As New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))

@@ -11,9 +11,9 @@ Partial Public Class maincad
         ' Any Kaidate other than 0 or 1 shows no message but still exits.
         If (Val(Text簡Ｒ屋根面積.Text) = 0) Then
             If (Kaidate = 0) Then
-                MessageBox.Show(MSG簡易重量１, CAPTION_ALL, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.MSG簡易重量１, ml.CAPTION_ALL, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
             ElseIf (Kaidate = 1) Then
-                MessageBox.Show(MSG簡易重量２, CAPTION_ALL, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.MSG簡易重量２, ml.CAPTION_ALL, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
             End If
             Exit Sub
         End If
@@ -21,25 +21,25 @@ Partial Public Class maincad
         If (Val(Text簡Ｒ小屋面積.Text) = 0) Then
             ' The attic area is optional. OK continues without it, and Cancel exits with no output
             ' changed.
-            If (MessageBox.Show(MSG簡易重量３, CAPTION_ALL, MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Cancel) Then Exit Sub
+            If (MessageBox.Show(ml.MSG簡易重量３, ml.CAPTION_ALL, MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Cancel) Then Exit Sub
         End If
 
         w = Val(Text簡Ｒ屋根荷重.Text) + Val(Text簡Ｒ太陽荷重.Text) + Val(Text簡Ｒ断熱荷重.Text) + Val(Text簡Ｒ積雪荷重.Text)
-        Text簡Ｒ荷重合計.Text = Format(w, FORMAT_kN_m2)
+        Text簡Ｒ荷重合計.Text = Format(w, ml.FORMAT_kN_m2)
         ' Rounds up to 0.01 and truncates below. For example, 1.234 gives 123.4 + 0.9 = 124.3, Fix
         ' makes 124, so 1.24. But 1.2305 gives 123.95, which becomes 123, so 1.23. The same rule
         ' is used for every weight here.
-        Label簡Ｒ屋根重量.Text = Format(Fix(w * kensu * 100.0! + 0.9) / 100.0!, FORMAT_kN)
+        Label簡Ｒ屋根重量.Text = Format(Fix(w * kensu * 100.0! + 0.9) / 100.0!, ml.FORMAT_kN)
 
         ' kensu is reused for the attic area.
         kensu = Val(Text簡Ｒ小屋面積.Text)
         If (Val(Text簡Ｒ小屋面積.Text) > 0) Then
-            Text簡Ｒ小屋長荷重計.Text = Format(Val(Text簡Ｒ小屋荷重.Text) + Val(Text簡Ｒ小屋長積載.Text), FORMAT_kN_m2)
-            Text簡Ｒ小屋地荷重計.Text = Format(Val(Text簡Ｒ小屋荷重.Text) + Val(Text簡Ｒ小屋地積載.Text), FORMAT_kN_m2)
+            Text簡Ｒ小屋長荷重計.Text = Format(Val(Text簡Ｒ小屋荷重.Text) + Val(Text簡Ｒ小屋長積載.Text), ml.FORMAT_kN_m2)
+            Text簡Ｒ小屋地荷重計.Text = Format(Val(Text簡Ｒ小屋荷重.Text) + Val(Text簡Ｒ小屋地積載.Text), ml.FORMAT_kN_m2)
             ' The total is read back from the formatted text, so the shown total and the weight
             ' always agree.
-            Label簡Ｒ小屋長重量.Text = Format(Fix(Val(Text簡Ｒ小屋長荷重計.Text) * kensu * 100.0! + 0.9) / 100.0!, FORMAT_kN)
-            Label簡Ｒ小屋地重量.Text = Format(Fix(Val(Text簡Ｒ小屋地荷重計.Text) * kensu * 100.0! + 0.9) / 100.0!, FORMAT_kN)
+            Label簡Ｒ小屋長重量.Text = Format(Fix(Val(Text簡Ｒ小屋長荷重計.Text) * kensu * 100.0! + 0.9) / 100.0!, ml.FORMAT_kN)
+            Label簡Ｒ小屋地重量.Text = Format(Fix(Val(Text簡Ｒ小屋地荷重計.Text) * kensu * 100.0! + 0.9) / 100.0!, ml.FORMAT_kN)
         Else
             ' Clearing these keeps stale attic weights from an earlier run out of the totals.
             Label簡Ｒ小屋長重量.Text = ""
@@ -62,24 +62,24 @@ Partial Public Class maincad
 
         kensu = Val(Text簡１屋根面積.Text)
         If (Val(Text簡１屋根面積.Text) = 0) Then
-            MessageBox.Show(MSG簡易重量１, CAPTION_ALL, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.MSG簡易重量１, ml.CAPTION_ALL, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
             Exit Sub
         End If
 
         If (Val(Text簡１小屋面積.Text) = 0) Then
-            If (MessageBox.Show(MSG簡易重量４, CAPTION_ALL, MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Cancel) Then Exit Sub
+            If (MessageBox.Show(ml.MSG簡易重量４, ml.CAPTION_ALL, MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Cancel) Then Exit Sub
         End If
 
         w = Val(Text簡１屋根荷重.Text) + Val(Text簡１太陽荷重.Text) + Val(Text簡１断熱荷重.Text) + Val(Text簡１積雪荷重.Text)
-        Text簡１荷重合計.Text = Format(w, FORMAT_kN_m2)
-        Label簡１屋根重量.Text = Format(Fix(w * kensu * 100.0! + 0.9) / 100.0!, FORMAT_kN)
+        Text簡１荷重合計.Text = Format(w, ml.FORMAT_kN_m2)
+        Label簡１屋根重量.Text = Format(Fix(w * kensu * 100.0! + 0.9) / 100.0!, ml.FORMAT_kN)
 
         kensu = Val(Text簡１小屋面積.Text)
         If (Val(Text簡１小屋面積.Text) > 0) Then
-            Text簡１小屋長荷重計.Text = Format(Val(Text簡１小屋荷重.Text) + Val(Text簡１小屋長積載.Text), FORMAT_kN_m2)
-            Text簡１小屋地荷重計.Text = Format(Val(Text簡１小屋荷重.Text) + Val(Text簡１小屋地積載.Text), FORMAT_kN_m2)
-            Label簡１小屋長重量.Text = Format(Fix(Val(Text簡１小屋長荷重計.Text) * kensu * 100.0! + 0.9) / 100.0!, FORMAT_kN)
-            Label簡１小屋地重量.Text = Format(Fix(Val(Text簡１小屋地荷重計.Text) * kensu * 100.0! + 0.9) / 100.0!, FORMAT_kN)
+            Text簡１小屋長荷重計.Text = Format(Val(Text簡１小屋荷重.Text) + Val(Text簡１小屋長積載.Text), ml.FORMAT_kN_m2)
+            Text簡１小屋地荷重計.Text = Format(Val(Text簡１小屋荷重.Text) + Val(Text簡１小屋地積載.Text), ml.FORMAT_kN_m2)
+            Label簡１小屋長重量.Text = Format(Fix(Val(Text簡１小屋長荷重計.Text) * kensu * 100.0! + 0.9) / 100.0!, ml.FORMAT_kN)
+            Label簡１小屋地重量.Text = Format(Fix(Val(Text簡１小屋地荷重計.Text) * kensu * 100.0! + 0.9) / 100.0!, ml.FORMAT_kN)
         Else
             Label簡１小屋長重量.Text = ""
             Label簡１小屋地重量.Text = ""
@@ -105,9 +105,9 @@ Partial Public Class maincad
 
         If (Val(Text簡２壁床面積.Text) = 0) Then
             If (Kaidate = 0) Then
-                MessageBox.Show(MSG簡易重量１, CAPTION_ALL, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.MSG簡易重量１, ml.CAPTION_ALL, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
             ElseIf (Kaidate = 1) Then
-                MessageBox.Show(MSG簡易重量２, CAPTION_ALL, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.MSG簡易重量２, ml.CAPTION_ALL, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
             End If
             Exit Sub
         Else
@@ -116,19 +116,19 @@ Partial Public Class maincad
             Text簡軒上壁面積10.Text = w1
             If (Val(Text簡軒上壁面積11.Text) > 0) Then
                 ' The notice is shown on every run while field 11 holds an area.
-                MessageBox.Show(MSG簡易重量１１, MSG簡易重量１２, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.MSG簡易重量１１, ml.MSG簡易重量１２, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                 w3 = w1 * Val(Text簡軒上壁面積11.Text)
                 w3 = Fix(w3 * 100.0! + 0.9) / 100.0!
                 ' The entered area is rewritten in FORMAT_kN.
-                Text簡軒上壁面積11.Text = Format(Val(Text簡軒上壁面積11.Text), FORMAT_kN)
-                Text簡軒上壁面積12.Text = Format(w3, FORMAT_kN)
+                Text簡軒上壁面積11.Text = Format(Val(Text簡軒上壁面積11.Text), ml.FORMAT_kN)
+                Text簡軒上壁面積12.Text = Format(w3, ml.FORMAT_kN)
             Else
                 Text簡軒上壁面積11.Text = ""
                 Text簡軒上壁面積12.Text = ""
             End If
 
-            Text簡２壁荷重計.Text = Format(Val(Text簡２外荷重.Text) + Val(Text簡２内荷重.Text) + Val(Text簡２壁断荷重.Text) + Val(Text簡２壁開荷重.Text), FORMAT_kN_m2)
-            Label簡２壁重量.Text = Format(Fix(Val(Text簡２壁荷重計.Text) * kensu * 100.0! + 0.9) / 100.0!, FORMAT_kN)
+            Text簡２壁荷重計.Text = Format(Val(Text簡２外荷重.Text) + Val(Text簡２内荷重.Text) + Val(Text簡２壁断荷重.Text) + Val(Text簡２壁開荷重.Text), ml.FORMAT_kN_m2)
+            Label簡２壁重量.Text = Format(Fix(Val(Text簡２壁荷重計.Text) * kensu * 100.0! + 0.9) / 100.0!, ml.FORMAT_kN)
 
             If (Val(Label簡２壁重量.Text) > 0) Then Group簡２壁.BackColor = Color.FromKnownColor(KnownColor.Control)
 
@@ -149,25 +149,25 @@ Partial Public Class maincad
         w3 = 0.0
 
         If (Val(Text簡１壁床面積.Text) = 0) Then
-            MessageBox.Show(MSG簡易重量１, CAPTION_ALL, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.MSG簡易重量１, ml.CAPTION_ALL, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
             Exit Sub
         End If
 
         w1 = (Val(Text簡易重量外壁荷重.Text) + Val(Text簡易重量壁断熱荷重.Text)) / 1000.0!
         Text簡軒上壁面積20.Text = w1
         If (Val(Text簡軒上壁面積21.Text) > 0) Then
-            MessageBox.Show(MSG簡易重量１１, MSG簡易重量１２, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.MSG簡易重量１１, ml.MSG簡易重量１２, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
             w3 = w1 * Val(Text簡軒上壁面積21.Text)
             w3 = Fix(w3 * 100.0! + 0.9) / 100.0!
-            Text簡軒上壁面積21.Text = Format(Val(Text簡軒上壁面積21.Text), FORMAT_kN)
-            Text簡軒上壁面積22.Text = Format(w3, FORMAT_kN)
+            Text簡軒上壁面積21.Text = Format(Val(Text簡軒上壁面積21.Text), ml.FORMAT_kN)
+            Text簡軒上壁面積22.Text = Format(w3, ml.FORMAT_kN)
         Else
             Text簡軒上壁面積21.Text = ""
             Text簡軒上壁面積22.Text = ""
         End If
 
-        Text簡１壁荷重計.Text = Format(Val(Text簡１外荷重.Text) + Val(Text簡１内荷重.Text) + Val(Text簡１壁断荷重.Text) + Val(Text簡１壁開荷重.Text), FORMAT_kN_m2)
-        Label簡１壁重量.Text = Format(Fix(Val(Text簡１壁荷重計.Text) * kensu * 100.0! + 0.9) / 100.0!, FORMAT_kN)
+        Text簡１壁荷重計.Text = Format(Val(Text簡１外荷重.Text) + Val(Text簡１内荷重.Text) + Val(Text簡１壁断荷重.Text) + Val(Text簡１壁開荷重.Text), ml.FORMAT_kN_m2)
+        Label簡１壁重量.Text = Format(Fix(Val(Text簡１壁荷重計.Text) * kensu * 100.0! + 0.9) / 100.0!, ml.FORMAT_kN)
 
         If (Val(Label簡１壁重量.Text) > 0) Then Group簡１壁.BackColor = Color.FromKnownColor(KnownColor.Control)
 
@@ -185,25 +185,25 @@ Partial Public Class maincad
 
         If (Val(Text簡２床面積.Text) = 0) Then
             If (Kaidate = 0) Then
-                MessageBox.Show(MSG簡易重量１, CAPTION_ALL, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.MSG簡易重量１, ml.CAPTION_ALL, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
             ElseIf (Kaidate = 1) Then
-                MessageBox.Show(MSG簡易重量２, CAPTION_ALL, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.MSG簡易重量２, ml.CAPTION_ALL, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
             End If
             Exit Sub
         Else
-            Text簡２床長荷重計.Text = Format(Val(Text簡２床荷重.Text) + Val(Text簡２床長積載.Text), FORMAT_kN_m2)
-            Text簡２床地荷重計.Text = Format(Val(Text簡２床荷重.Text) + Val(Text簡２床地積載.Text), FORMAT_kN_m2)
+            Text簡２床長荷重計.Text = Format(Val(Text簡２床荷重.Text) + Val(Text簡２床長積載.Text), ml.FORMAT_kN_m2)
+            Text簡２床地荷重計.Text = Format(Val(Text簡２床荷重.Text) + Val(Text簡２床地積載.Text), ml.FORMAT_kN_m2)
 
             If (Val(Text簡１小屋面積2.Text) > 0) Then
                 ' The attic portion uses load 2 plus the same live load as the floor. For example,
                 ' (0.6 + 1.3) × 5 = 9.5, which is added before rounding.
                 kensu = (Val(Text簡１小屋荷重2.Text) + Val(Text簡２床長積載.Text)) * Val(Text簡１小屋面積2.Text)
-                Label簡２床長重量.Text = Format(Fix((Val(Text簡２床長荷重計.Text) * menseki + kensu) * 100.0! + 0.9) / 100.0!, FORMAT_kN)
+                Label簡２床長重量.Text = Format(Fix((Val(Text簡２床長荷重計.Text) * menseki + kensu) * 100.0! + 0.9) / 100.0!, ml.FORMAT_kN)
                 kensu = (Val(Text簡１小屋荷重2.Text) + Val(Text簡２床地積載.Text)) * Val(Text簡１小屋面積2.Text)
-                Label簡２床地重量.Text = Format(Fix((Val(Text簡２床地荷重計.Text) * menseki + kensu) * 100.0! + 0.9) / 100.0!, FORMAT_kN)
+                Label簡２床地重量.Text = Format(Fix((Val(Text簡２床地荷重計.Text) * menseki + kensu) * 100.0! + 0.9) / 100.0!, ml.FORMAT_kN)
             Else
-                Label簡２床長重量.Text = Format(Fix(Val(Text簡２床長荷重計.Text) * menseki * 100.0! + 0.9) / 100.0!, FORMAT_kN)
-                Label簡２床地重量.Text = Format(Fix(Val(Text簡２床地荷重計.Text) * menseki * 100.0! + 0.9) / 100.0!, FORMAT_kN)
+                Label簡２床長重量.Text = Format(Fix(Val(Text簡２床長荷重計.Text) * menseki * 100.0! + 0.9) / 100.0!, ml.FORMAT_kN)
+                Label簡２床地重量.Text = Format(Fix(Val(Text簡２床地荷重計.Text) * menseki * 100.0! + 0.9) / 100.0!, ml.FORMAT_kN)
             End If
 
             ' Only the second weight of the pair decides whether the section is marked finished.
@@ -220,14 +220,14 @@ Partial Public Class maincad
         menseki = Val(Text簡１床面積.Text)
 
         If (Val(Text簡１床面積.Text) = 0) Then
-            MessageBox.Show(MSG簡易重量１, CAPTION_ALL, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.MSG簡易重量１, ml.CAPTION_ALL, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
             Exit Sub
         Else
-            Text簡１床長荷重計.Text = Format(Val(Text簡１床荷重.Text) + Val(Text簡１床長積載.Text), FORMAT_kN_m2)
-            Text簡１床地荷重計.Text = Format(Val(Text簡１床荷重.Text) + Val(Text簡１床地積載.Text), FORMAT_kN_m2)
+            Text簡１床長荷重計.Text = Format(Val(Text簡１床荷重.Text) + Val(Text簡１床長積載.Text), ml.FORMAT_kN_m2)
+            Text簡１床地荷重計.Text = Format(Val(Text簡１床荷重.Text) + Val(Text簡１床地積載.Text), ml.FORMAT_kN_m2)
 
-            Label簡１床長重量.Text = Format(Fix(Val(Text簡１床長荷重計.Text) * menseki * 100.0! + 0.9) / 100.0!, FORMAT_kN)
-            Label簡１床地重量.Text = Format(Fix(Val(Text簡１床地荷重計.Text) * menseki * 100.0! + 0.9) / 100.0!, FORMAT_kN)
+            Label簡１床長重量.Text = Format(Fix(Val(Text簡１床長荷重計.Text) * menseki * 100.0! + 0.9) / 100.0!, ml.FORMAT_kN)
+            Label簡１床地重量.Text = Format(Fix(Val(Text簡１床地荷重計.Text) * menseki * 100.0! + 0.9) / 100.0!, ml.FORMAT_kN)
 
             If (Val(Label簡１床地重量.Text) > 0) Then Group簡１床.BackColor = Color.FromKnownColor(KnownColor.Control)
 
@@ -242,15 +242,15 @@ Partial Public Class maincad
         menseki = Val(Text簡２バ面積.Text)
 
         If (Val(Text簡２バ面積.Text) = 0) Then
-            MessageBox.Show(MSG簡易重量１３, CAPTION_ALL, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.MSG簡易重量１３, ml.CAPTION_ALL, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
             Exit Sub
         Else
             ' Each balcony total also includes its own snow load.
-            Text簡２バ長積荷重計.Text = Format(Val(Text簡２バ荷重.Text) + Val(Text簡２バ長積載.Text) + Val(Text簡２バ積雪荷重1.Text), FORMAT_kN_m2)
-            Text簡２バ地積荷重計.Text = Format(Val(Text簡２バ荷重.Text) + Val(Text簡２バ地積載.Text) + Val(Text簡２バ積雪荷重2.Text), FORMAT_kN_m2)
+            Text簡２バ長積荷重計.Text = Format(Val(Text簡２バ荷重.Text) + Val(Text簡２バ長積載.Text) + Val(Text簡２バ積雪荷重1.Text), ml.FORMAT_kN_m2)
+            Text簡２バ地積荷重計.Text = Format(Val(Text簡２バ荷重.Text) + Val(Text簡２バ地積載.Text) + Val(Text簡２バ積雪荷重2.Text), ml.FORMAT_kN_m2)
 
-            Label簡２バ長重量.Text = Format(Fix(Val(Text簡２バ長積荷重計.Text) * menseki * 100.0! + 0.9) / 100.0!, FORMAT_kN)
-            Label簡２バ地重量.Text = Format(Fix(Val(Text簡２バ地積荷重計.Text) * menseki * 100.0! + 0.9) / 100.0!, FORMAT_kN)
+            Label簡２バ長重量.Text = Format(Fix(Val(Text簡２バ長積荷重計.Text) * menseki * 100.0! + 0.9) / 100.0!, ml.FORMAT_kN)
+            Label簡２バ地重量.Text = Format(Fix(Val(Text簡２バ地積荷重計.Text) * menseki * 100.0! + 0.9) / 100.0!, ml.FORMAT_kN)
 
             If (Val(Label簡２バ地重量.Text) > 0) Then Group簡２バ.BackColor = Color.FromKnownColor(KnownColor.Control)
 
@@ -266,23 +266,23 @@ Partial Public Class maincad
 
         If (Val(Text簡ベタ基礎外立長.Text) = 0) Then
             ' A zero outer length is allowed after Yes, and that wall weight is then left blank.
-            If (MessageBox.Show(MSG簡易重量１４, CAPTION_ALL1, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.No) Then Exit Sub
+            If (MessageBox.Show(ml.MSG簡易重量１４, ml.CAPTION_ALL1, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.No) Then Exit Sub
         End If
 
         If (Val(Text簡ベタ基礎内立長.Text) = 0) Then
-            If (MessageBox.Show(MSG簡易重量１５, CAPTION_ALL1, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.No) Then Exit Sub
+            If (MessageBox.Show(ml.MSG簡易重量１５, ml.CAPTION_ALL1, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.No) Then Exit Sub
         End If
 
         ' The slab area is mandatory, unlike the wall lengths.
         If (Val(Text簡ベタ基礎面.Text) = 0) Then
-            MessageBox.Show(MSG簡易重量１６, CAPTION_ALL, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.MSG簡易重量１６, ml.CAPTION_ALL, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
             Exit Sub
         End If
 
         w = Val(Text簡ベタ基礎外立厚.Text) * Val(Text簡ベタ基礎外立高.Text) * Val(Text簡ベタ基礎外立長.Text) * Val(Text簡ベタ基礎コン重.Text)
         w = Fix(w * 100.0! + 0.9) / 100.0!
         If (w > 0) Then
-            Text簡ベタ基礎外立重.Text = Format(w, FORMAT_kN)
+            Text簡ベタ基礎外立重.Text = Format(w, ml.FORMAT_kN)
         Else
             Text簡ベタ基礎外立重.Text = ""
         End If
@@ -291,7 +291,7 @@ Partial Public Class maincad
         w = Val(Text簡ベタ基礎外立厚下.Text) * Val(Text簡ベタ基礎外立高下.Text) * Val(Text簡ベタ基礎外立長.Text) * Val(Text簡ベタ基礎コン重.Text)
         w = Fix(w * 100.0! + 0.9) / 100.0!
         If (w > 0) Then
-            Text簡ベタ基礎外立重下.Text = Format(w, FORMAT_kN)
+            Text簡ベタ基礎外立重下.Text = Format(w, ml.FORMAT_kN)
         Else
             Text簡ベタ基礎外立重下.Text = ""
         End If
@@ -299,7 +299,7 @@ Partial Public Class maincad
         w = Val(Text簡ベタ基礎内立厚.Text) * Val(Text簡ベタ基礎内立高.Text) * Val(Text簡ベタ基礎内立長.Text) * Val(Text簡ベタ基礎コン重.Text)
         w = Fix(w * 100.0! + 0.9) / 100.0!
         If (w > 0) Then
-            Text簡ベタ基礎内立重.Text = Format(w, FORMAT_kN)
+            Text簡ベタ基礎内立重.Text = Format(w, ml.FORMAT_kN)
         Else
             Text簡ベタ基礎内立重.Text = ""
         End If
@@ -307,7 +307,7 @@ Partial Public Class maincad
         w = Val(Text簡ベタ基礎厚.Text) * Val(Text簡ベタ基礎面.Text) * Val(Text簡ベタ基礎コン重.Text)
         w = Fix(w * 100.0! + 0.9) / 100.0!
         If (w > 0) Then
-            Text簡ベタ基礎重.Text = Format(w, FORMAT_kN)
+            Text簡ベタ基礎重.Text = Format(w, ml.FORMAT_kN)
         Else
             Text簡ベタ基礎重.Text = ""
         End If
@@ -316,7 +316,7 @@ Partial Public Class maincad
         ' leaves out the lower outer part.
         w = Val(Text簡ベタ基礎外立重.Text) + Val(Text簡ベタ基礎内立重.Text)
         If (w > 0) Then
-            Text簡ベタ基礎立上り重量計.Text = Format(w, FORMAT_kN)
+            Text簡ベタ基礎立上り重量計.Text = Format(w, ml.FORMAT_kN)
         Else
             Text簡ベタ基礎立上り重量計.Text = ""
         End If
@@ -324,7 +324,7 @@ Partial Public Class maincad
         ' The grand total includes the lower outer part.
         w = Val(Text簡ベタ基礎外立重.Text) + Val(Text簡ベタ基礎外立重下.Text) + Val(Text簡ベタ基礎内立重.Text) + Val(Text簡ベタ基礎重.Text)
         If (w > 0) Then
-            Text簡ベタ基礎合計重量.Text = Format(w, FORMAT_kN)
+            Text簡ベタ基礎合計重量.Text = Format(w, ml.FORMAT_kN)
         Else
             Text簡ベタ基礎合計重量.Text = ""
         End If

@@ -65,7 +65,7 @@ true1:
         ' negative, so Fix acts as a floor here.
         dbl1 = Fix(dbl1 / 10 + 0.9) / 100
 
-        Text簡ベタ基礎外立長.Text = Format(dbl1, 数値2)
+        Text簡ベタ基礎外立長.Text = Format(dbl1, ml.数値2)
         ' These weights were computed from the old length, so they are blanked until the next
         ' calculation.
         Text簡ベタ基礎外立重.Text = ""
@@ -109,7 +109,7 @@ true2:
         ' Same rounding as for the outer length.
         dbl1 = Fix(dbl1 / 10 + 0.9) / 100
 
-        Text簡ベタ基礎内立長.Text = Format(dbl1, 数値2)
+        Text簡ベタ基礎内立長.Text = Format(dbl1, ml.数値2)
         Text簡ベタ基礎内立重.Text = ""
 
     End Sub

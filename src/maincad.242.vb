@@ -263,7 +263,7 @@ Partial Public Class maincad
                 ' long. When no separator is left, InStr gives 0 and Mid from 1 keeps the string
                 ' unchanged.
                 For j = 1 To 4
-                    BunkaiString = Mid(BunkaiString, InStr(BunkaiString, Kt5Setteikoumoku7) + 1)
+                    BunkaiString = Mid(BunkaiString, InStr(BunkaiString, ml.Kt5Setteikoumoku7) + 1)
                 Next
 
                 Label柱負担２径２階強度3.Text = Trim(BunkaiString)
@@ -274,7 +274,7 @@ Partial Public Class maincad
 
 
         ' Reached only when no row contains the key.
-        Label柱負担２径２階強度3.Text = nasi4
+        Label柱負担２径２階強度3.Text = ml.nasi4
 
 
     End Sub
@@ -505,7 +505,7 @@ Partial Public Class maincad
             If InStr(HasiraKyodo(i), Sikibetu) > 0 Then
                 BunkaiString = HasiraKyodo(i)
                 For j = 1 To 4
-                    BunkaiString = Mid(BunkaiString, InStr(BunkaiString, Kt5Setteikoumoku7) + 1)
+                    BunkaiString = Mid(BunkaiString, InStr(BunkaiString, ml.Kt5Setteikoumoku7) + 1)
                 Next
 
                 Label柱負担２径１階強度1.Text = Trim(BunkaiString)
@@ -515,7 +515,7 @@ Partial Public Class maincad
         Next
 
 
-        Label柱負担２径１階強度1.Text = nasi4
+        Label柱負担２径１階強度1.Text = ml.nasi4
 
     End Sub
 

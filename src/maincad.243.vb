@@ -65,13 +65,13 @@ Partial Public Class maincad
                     ' Each pass drops everything up to and including the next lmc, so a row laid
                     ' out as k1, k2, k3, k4, value with lmc between them leaves just the value
                     ' after four passes. If lmc is missing, the string is left unchanged.
-                    InsString = Mid(InsString, InStr(InsString, lmc) + 1)
+                    InsString = Mid(InsString, InStr(InsString, ml.lmc) + 1)
                 Next ix
                 GoTo HasiraKyodoLoopProc1
             End If
         Next i
         ' No row matched, so the strength label shows the ndn() text instead of a value.
-        Label柱負担２径１階強度2.Text = ndn()
+        Label柱負担２径１階強度2.Text = ml.ndn()
         Exit Sub
 HasiraKyodoLoopProc1:
         Label柱負担２径１階強度2.Text = Trim(InsString)
@@ -106,16 +106,16 @@ HasiraKyodoLoopProc1:
         ' With no standard chosen, both lists stay empty.
         If Combo柱負担２径１階規格3.Text = "" Then
             Exit Sub
-        ElseIf Combo柱負担２径１階規格3.Text = ndo() Then
+        ElseIf Combo柱負担２径１階規格3.Text = ml.ndo() Then
             ' This scan runs through all 381 rows without stopping, so if a marker row appears
             ' more than once, its last position is used. A marker that is never found leaves its
             ' index at 0.
             For i = 0 To 380
-                If HasiraKyodo(i) = ndp() Then
+                If HasiraKyodo(i) = ml.ndp() Then
                     ibw = i
-                ElseIf HasiraKyodo(i) = ndq() Then
+                ElseIf HasiraKyodo(i) = ml.ndq() Then
                     ie = i
-                ElseIf HasiraKyodo(i) = ndr() Then
+                ElseIf HasiraKyodo(i) = ml.ndr() Then
                     iL = i
                 End If
             Next i
@@ -136,13 +136,13 @@ HasiraKyodoLoopProc1:
 
             Combo柱負担２径１階等級3.Items.Add("")
 
-        ElseIf Combo柱負担２径１階規格3.Text = nds() Then
+        ElseIf Combo柱負担２径１階規格3.Text = ml.nds() Then
             For i = 0 To 380
-                If HasiraKyodo(i) = ndt() Then
+                If HasiraKyodo(i) = ml.ndt() Then
                     ibw = i
-                ElseIf HasiraKyodo(i) = ndu() Then
+                ElseIf HasiraKyodo(i) = ml.ndu() Then
                     ie = i
-                ElseIf HasiraKyodo(i) = ndv() Then
+                ElseIf HasiraKyodo(i) = ml.ndv() Then
                     iL = i
                 End If
             Next i
@@ -158,13 +158,13 @@ HasiraKyodoLoopProc1:
 
             Combo柱負担２径１階等級3.Items.Add("")
 
-        ElseIf Combo柱負担２径１階規格3.Text = nay() Then
+        ElseIf Combo柱負担２径１階規格3.Text = ml.nay() Then
             For i = 0 To 380
-                If HasiraKyodo(i) = ndw() Then
+                If HasiraKyodo(i) = ml.ndw() Then
                     ibw = i
-                ElseIf HasiraKyodo(i) = ndx() Then
+                ElseIf HasiraKyodo(i) = ml.ndx() Then
                     ie = i
-                ElseIf HasiraKyodo(i) = ndy() Then
+                ElseIf HasiraKyodo(i) = ml.ndy() Then
                     iL = i
                 End If
             Next i
@@ -180,13 +180,13 @@ HasiraKyodoLoopProc1:
 
             Combo柱負担２径１階等級3.Items.Add("")
 
-        ElseIf Combo柱負担２径１階規格3.Text = ndz() Then
+        ElseIf Combo柱負担２径１階規格3.Text = ml.ndz() Then
             For i = 0 To 380
-                If HasiraKyodo(i) = nea() Then
+                If HasiraKyodo(i) = ml.nea() Then
                     ibw = i
-                ElseIf HasiraKyodo(i) = neb() Then
+                ElseIf HasiraKyodo(i) = ml.neb() Then
                     ie = i
-                ElseIf HasiraKyodo(i) = nec() Then
+                ElseIf HasiraKyodo(i) = ml.nec() Then
                     iL = i
                 End If
             Next i
@@ -202,13 +202,13 @@ HasiraKyodoLoopProc1:
 
             Combo柱負担２径１階等級3.Items.Add("")
 
-        ElseIf Combo柱負担２径１階規格3.Text = ned() Then
+        ElseIf Combo柱負担２径１階規格3.Text = ml.ned() Then
             For i = 0 To 380
-                If HasiraKyodo(i) = nee() Then
+                If HasiraKyodo(i) = ml.nee() Then
                     ibw = i
-                ElseIf HasiraKyodo(i) = nef() Then
+                ElseIf HasiraKyodo(i) = ml.nef() Then
                     ie = i
-                ElseIf HasiraKyodo(i) = neg() Then
+                ElseIf HasiraKyodo(i) = ml.neg() Then
                     iL = i
                 End If
             Next i
@@ -277,13 +277,13 @@ HasiraKyodoLoopProc1:
             If InStr(HasiraKyodo(i), KeyString) > 0 Then
                 InsString = HasiraKyodo(i)
                 For ix = 1 To 4
-                    InsString = Mid(InsString, InStr(InsString, lmc) + 1)
+                    InsString = Mid(InsString, InStr(InsString, ml.lmc) + 1)
                 Next ix
                 ' Leaves the search at the first matching row.
                 GoTo HasiraKyodoLoopProc1
             End If
         Next i
-        Label柱負担２径１階強度3.Text = ndn()
+        Label柱負担２径１階強度3.Text = ml.ndn()
         Exit Sub
 HasiraKyodoLoopProc1:
         Label柱負担２径１階強度3.Text = Trim(InsString)

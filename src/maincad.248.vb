@@ -1,6 +1,21 @@
 Imports VB = Microsoft.VisualBasic
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
+    Private KikakuHDNamiKita As Object
+    Private KikakuHDNamiSitu As Object
+    Private KikakuHDNamiSo As Object
+    Private KikakuHdeNamiKita As Object
+    Private KikakuHdeNamiSitu As Object
+    Private KikakuHdeNamiSo As Object
+    Private KikakuIzeNamiKita As Object
+    Private KikakuIzeNamiSitu As Object
+    Private KikakuIzeNamiSo As Object
+    Private KikakuSDHNamiKita As Object
+    Private KikakuSDHNamiSitu As Object
+    Private KikakuSDHNamiSo As Object
+    Private KikakuWNamiKita As Object
+    Private KikakuWNamiSitu As Object
+    Private KikakuWNamiSo As Object
 
     ''' <summary>
     ''' Changing the standard rebuilds the species and grade lists from HasiraKyodo and clears every
@@ -60,7 +75,7 @@ Partial Public Class maincad
         ' An empty standard leaves both lists empty after the clear above. A standard text that
         ' matches none of the branches below does the same.
         If Combo柱負担３径２階外規格3.Text = "" Then
-        ElseIf Combo柱負担３径２階外規格3.Text = KikakuHde Then
+        ElseIf Combo柱負担３径２階外規格3.Text = ml.KikakuHde Then
 
             ' This scans a fixed range of indices 0 to 380, so HasiraKyodo must hold at least 381
             ' entries. When a marker row appears more than once, the last one found is used.
@@ -90,7 +105,7 @@ Partial Public Class maincad
             Next
             Combo柱負担３径２階外等級3.Items.Add("")
 
-        ElseIf Combo柱負担３径２階外規格3.Text = KikakuIze Then
+        ElseIf Combo柱負担３径２階外規格3.Text = ml.KikakuIze Then
 
             For ii = 0 To 380 'カウント
                 If HasiraKyodo(ii) = KikakuIzeNamiSitu Then
@@ -112,7 +127,7 @@ Partial Public Class maincad
             Next
             Combo柱負担３径２階外等級3.Items.Add("")
 
-        ElseIf Combo柱負担３径２階外規格3.Text = KikakuW Then
+        ElseIf Combo柱負担３径２階外規格3.Text = ml.KikakuW Then
 
             For ii = 0 To 380 'カウント
                 If HasiraKyodo(ii) = KikakuWNamiSitu Then
@@ -134,7 +149,7 @@ Partial Public Class maincad
             Next
             Combo柱負担３径２階外等級3.Items.Add("")
 
-        ElseIf Combo柱負担３径２階外規格3.Text = KikakuSDH Then
+        ElseIf Combo柱負担３径２階外規格3.Text = ml.KikakuSDH Then
 
             For ii = 0 To 380 'カウント
                 If HasiraKyodo(ii) = KikakuSDHNamiSitu Then
@@ -156,7 +171,7 @@ Partial Public Class maincad
             Next
             Combo柱負担３径２階外等級3.Items.Add("")
 
-        ElseIf Combo柱負担３径２階外規格3.Text = KikakuHD Then
+        ElseIf Combo柱負担３径２階外規格3.Text = ml.KikakuHD Then
 
             For ii = 0 To 380 'カウント
                 If HasiraKyodo(ii) = KikakuHDNamiSitu Then
@@ -304,7 +319,7 @@ Partial Public Class maincad
                 ' it. If a delimiter is missing, InStr gives 0 and Mid from position 1 keeps the
                 ' whole string for that pass.
                 For iii = 1 To 4 '0～3	列	樹種	当座	細長	低減	有効	負担
-                    sgijj = VB.Mid(sgijj, InStr(sgijj, ShikakuB) + 1)
+                    sgijj = VB.Mid(sgijj, InStr(sgijj, ml.ShikakuB) + 1)
                 Next iii
                 GoTo labelA1
 
@@ -313,7 +328,7 @@ Partial Public Class maincad
         Next ii
 
         ' HasiraK0 is shown only when all three parts are set and no row contains the key.
-        Label柱負担３径２階外強度3.Text = HasiraK0
+        Label柱負担３径２階外強度3.Text = ml.HasiraK0
         Exit Sub
 
         'データがあった場合の表示
@@ -375,7 +390,7 @@ labelA1:
         Label柱負担３径２階内任21.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Window)
 
         If Combo柱負担３径２階内規格1.Text = "" Then
-        ElseIf Combo柱負担３径２階内規格1.Text = KikakuHde Then
+        ElseIf Combo柱負担３径２階内規格1.Text = ml.KikakuHde Then
 
             ' Same marker scan as the outer-post handler: indices 0 to 380, the last match wins,
             ' and a marker that is not found stays at 0.
@@ -399,7 +414,7 @@ labelA1:
             Next
             Combo柱負担３径２階内等級1.Items.Add("")
 
-        ElseIf Combo柱負担３径２階内規格1.Text = KikakuIze Then
+        ElseIf Combo柱負担３径２階内規格1.Text = ml.KikakuIze Then
 
             For ii = 0 To 380 'カウント
                 If HasiraKyodo(ii) = KikakuIzeNamiSitu Then
@@ -421,7 +436,7 @@ labelA1:
             Next
             Combo柱負担３径２階内等級1.Items.Add("")
 
-        ElseIf Combo柱負担３径２階内規格1.Text = KikakuW Then
+        ElseIf Combo柱負担３径２階内規格1.Text = ml.KikakuW Then
 
             For ii = 0 To 380 'カウント
                 If HasiraKyodo(ii) = KikakuWNamiSitu Then
@@ -443,7 +458,7 @@ labelA1:
             Next
             Combo柱負担３径２階内等級1.Items.Add("")
 
-        ElseIf Combo柱負担３径２階内規格1.Text = KikakuSDH Then
+        ElseIf Combo柱負担３径２階内規格1.Text = ml.KikakuSDH Then
 
             For ii = 0 To 380 'カウント
                 If HasiraKyodo(ii) = KikakuSDHNamiSitu Then
@@ -465,7 +480,7 @@ labelA1:
             Next
             Combo柱負担３径２階内等級1.Items.Add("")
 
-        ElseIf Combo柱負担３径２階内規格1.Text = KikakuHD Then
+        ElseIf Combo柱負担３径２階内規格1.Text = ml.KikakuHD Then
 
             For ii = 0 To 380 'カウント
                 If HasiraKyodo(ii) = KikakuHDNamiSitu Then
@@ -603,7 +618,7 @@ labelA1:
                 ' Same stripping as the outer-post handler: four passes keep the text after the
                 ' fourth ShikakuB, and a missing delimiter leaves that pass unchanged.
                 For iii = 1 To 4 '0～3	列	樹種	当座	細長	低減	有効	負担
-                    sgijj = VB.Mid(sgijj, InStr(sgijj, ShikakuB) + 1)
+                    sgijj = VB.Mid(sgijj, InStr(sgijj, ml.ShikakuB) + 1)
                 Next iii
                 GoTo labelA1
 
@@ -611,7 +626,7 @@ labelA1:
 
         Next ii
 
-        Label柱負担３径２階内強度1.Text = HasiraK0
+        Label柱負担３径２階内強度1.Text = ml.HasiraK0
         Exit Sub
 
         'データがあった場合の表示

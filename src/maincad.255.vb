@@ -21,14 +21,14 @@ Partial Public Class maincad
 
     Private Sub Button簡易重量数値複写_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button簡易重量数値複写.Click
         ' The dialog is modal, so the copy below only runs after the user closes it.
-        MessageBox.Show(EarthquakeMessage, Trimer, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+        MessageBox.Show(ml.EarthquakeMessage, ml.Trimer, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
 
         簡易計算ツールChk = True
 
         ' In standard-size mode, only MathFloor1 and MathFloor2 are used. The second-storey sides
         ' are emptied, disabled and read-only.
-        Text簡易重量１階短辺.Text = MathFloor1
-        Text簡易重量１階長辺.Text = MathFloor2
+        Text簡易重量１階短辺.Text = ml.MathFloor1
+        Text簡易重量１階長辺.Text = ml.MathFloor2
         Text簡易重量２階短辺.Enabled = False
         Text簡易重量２階長辺.Enabled = False
         Text簡易重量２階短辺.Text = ""
@@ -47,12 +47,12 @@ Partial Public Class maincad
         ' Kaidate 0 reads the single-storey height and 1 reads both storeys. Any other value
         ' copies nothing. Heights are in millimetres, so 2850 becomes 2.85.
         If Kaidate = 0 Then
-            Text簡易重量１階階高.Text = Format(Val(Text階高平家.Text) / 1000, Mid2)
+            Text簡易重量１階階高.Text = Format(Val(Text階高平家.Text) / 1000, ml.Mid2)
             Text簡易重量１階床面積.Text = Text内訳Af1.Text
         ElseIf Kaidate = 1 Then
-            Text簡易重量１階階高.Text = Format(Val(Text階高１階.Text) / 1000, Mid2)
+            Text簡易重量１階階高.Text = Format(Val(Text階高１階.Text) / 1000, ml.Mid2)
             Text簡易重量１階床面積.Text = Text内訳Af1.Text
-            Text簡易重量２階階高.Text = Format(Val(Text階高２階.Text) / 1000, Mid2)
+            Text簡易重量２階階高.Text = Format(Val(Text階高２階.Text) / 1000, ml.Mid2)
             Text簡易重量２階床面積.Text = Text内訳Af2.Text
         End If
 
@@ -107,7 +107,7 @@ Partial Public Class maincad
         ' fields.
         If (Val(Text簡易重量１階短辺.Text) = 6 And Val(Text簡易重量１階長辺.Text) = 16.5) Then
 
-            MessageBox.Show(KabeColorRemarks, Trimer, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.KabeColorRemarks, ml.Trimer, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
 
             Text簡易重量１階短辺.Text = ""
             Text簡易重量１階長辺.Text = ""
@@ -134,17 +134,17 @@ Partial Public Class maincad
             ' This exit happens after the fields were cleared and unlocked and the flag was set to
             ' False, so they stay empty and editable.
             If A401A = 0.0 Then
-                MessageBox.Show(KabeDirections, TrimerWarning, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.KabeDirections, ml.TrimerWarning, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
 
                 Exit Sub
             Else
                 ' The smaller width always goes to the short side, whichever axis it came from.
                 If A401A <= A401B Then
-                    Text簡易重量１階短辺.Text = Format(A401A, Mid2)
-                    Text簡易重量１階長辺.Text = Format(A401B, Mid2)
+                    Text簡易重量１階短辺.Text = Format(A401A, ml.Mid2)
+                    Text簡易重量１階長辺.Text = Format(A401B, ml.Mid2)
                 Else
-                    Text簡易重量１階短辺.Text = Format(A401B, Mid2)
-                    Text簡易重量１階長辺.Text = Format(A401A, Mid2)
+                    Text簡易重量１階短辺.Text = Format(A401B, ml.Mid2)
+                    Text簡易重量１階長辺.Text = Format(A401A, ml.Mid2)
                 End If
             End If
 
@@ -157,19 +157,19 @@ Partial Public Class maincad
                 A401B = Math.Abs(MaxWidthY1(2) - MaxWidthY2(2)) / 1000
 
                 If A401A <= A401B Then
-                    Text簡易重量２階短辺.Text = Format(A401A, Mid2)
-                    Text簡易重量２階長辺.Text = Format(A401B, Mid2)
+                    Text簡易重量２階短辺.Text = Format(A401A, ml.Mid2)
+                    Text簡易重量２階長辺.Text = Format(A401B, ml.Mid2)
                 Else
-                    Text簡易重量２階短辺.Text = Format(A401B, Mid2)
-                    Text簡易重量２階長辺.Text = Format(A401A, Mid2)
+                    Text簡易重量２階短辺.Text = Format(A401B, ml.Mid2)
+                    Text簡易重量２階長辺.Text = Format(A401A, ml.Mid2)
                 End If
             End If
         Else
-            MessageBox.Show(iekazuvbcrlfvbcrlf, Trimer, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.iekazuvbcrlfvbcrlf, ml.Trimer, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
 
 
-            Text簡易重量１階短辺.Text = MathFloor1
-            Text簡易重量１階長辺.Text = MathFloor2
+            Text簡易重量１階短辺.Text = ml.MathFloor1
+            Text簡易重量１階長辺.Text = ml.MathFloor2
 
             Text簡易重量２階短辺.Enabled = False
             Text簡易重量２階長辺.Enabled = False
@@ -197,20 +197,20 @@ Partial Public Class maincad
         Dim A401A As Single = 0.0
         Dim A401B As Single = 0.0
 
-        MessageBox.Show(EarthquakeMessage, Trimer, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+        MessageBox.Show(ml.EarthquakeMessage, ml.Trimer, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
 
         If Kaidate = 0 Then
-            Text柱負担１階階高.Text = Format(Val(Text階高平家.Text) / 1000, Mid2)
+            Text柱負担１階階高.Text = Format(Val(Text階高平家.Text) / 1000, ml.Mid2)
             Text柱負担１階床面積.Text = Text内訳Af1.Text
         ElseIf Kaidate = 1 Then
-            Text柱負担１階階高.Text = Format(Val(Text階高１階.Text) / 1000, Mid2)
+            Text柱負担１階階高.Text = Format(Val(Text階高１階.Text) / 1000, ml.Mid2)
             Text柱負担１階床面積.Text = Text内訳Af1.Text
-            Text柱負担２階階高.Text = Format(Val(Text階高２階.Text) / 1000, Mid2)
+            Text柱負担２階階高.Text = Format(Val(Text階高２階.Text) / 1000, ml.Mid2)
             Text柱負担２階床面積.Text = Text内訳Af2.Text
         End If
 
-        Text柱負担１階短辺.Text = MathFloor1
-        Text柱負担１階長辺.Text = MathFloor2
+        Text柱負担１階短辺.Text = ml.MathFloor1
+        Text柱負担１階長辺.Text = ml.MathFloor2
 
         Text柱負担２階短辺.Enabled = False
         Text柱負担２階長辺.Enabled = False
@@ -270,7 +270,7 @@ Partial Public Class maincad
                 A401A = Fix(0.2 * A401B * 1000 + 0.9) / 1000
             End If
 
-            Text柱負担せん断力.Text = Format(A401A, Mid2)
+            Text柱負担せん断力.Text = Format(A401A, ml.Mid2)
 
             ' This compares the formatted text, so the Mid2 rounding decides whether the
             ' ground-type note shows.
@@ -286,49 +286,49 @@ Partial Public Class maincad
         If Text柱負担Z.Text = "" Then
             ' Any setting below 1, including 0 and non-numeric text, falls back to Text1.
             If Val(KankyoSettei(85)) = 0 Then
-                Text柱負担Z.Text = Text1
+                Text柱負担Z.Text = ml.Text1
             ElseIf Val(KankyoSettei(85)) < 1 Then
-                Text柱負担Z.Text = Text1
+                Text柱負担Z.Text = ml.Text1
             Else
-                Text柱負担Z.Text = Format(Val(KankyoSettei(85)), KabeForm1)
+                Text柱負担Z.Text = Format(Val(KankyoSettei(85)), ml.KabeForm1)
             End If
         End If
 
         If Text柱負担Rt.Text = "" Then
-            Text柱負担Rt.Text = Text1
+            Text柱負担Rt.Text = ml.Text1
         End If
 
         If Text柱負担外壁開口率.Text = "" Then
-            Text柱負担外壁開口率.Text = Text5
+            Text柱負担外壁開口率.Text = ml.Text5
         End If
 
         ' Val returns 0 for blank or non-numeric text, so those also get the default.
         If Val(Text柱負担面積.Text) = 0 Then
-            Text柱負担面積.Text = Text3
+            Text柱負担面積.Text = ml.Text3
         End If
 
         If Val(Label柱負担１径負担面積.Text) = 0 Then
-            Label柱負担１径負担面積.Text = Text3
+            Label柱負担１径負担面積.Text = ml.Text3
         End If
 
         If Val(Text詳細柱負担負担面積.Text) = 0 Then
-            Text詳細柱負担負担面積.Text = Text3
+            Text詳細柱負担負担面積.Text = ml.Text3
         End If
 
         If Kaidate = 0 Then
             If Label柱負担１径１階基準強度.Text = "" Then
-                Label柱負担１径１階基準強度.Text = Textb3
+                Label柱負担１径１階基準強度.Text = ml.Textb3
             End If
         ElseIf Kaidate = 1 Then
             If Label柱負担１径１階基準強度.Text = "" Then
-                Label柱負担１径１階基準強度.Text = Textb3
+                Label柱負担１径１階基準強度.Text = ml.Textb3
             End If
             If Label柱負担１径２階基準強度.Text = "" Then
-                Label柱負担１径２階基準強度.Text = Textb3
+                Label柱負担１径２階基準強度.Text = ml.Textb3
             End If
         End If
         ' Unlike the fields above, the species is reset on every copy, even if the user chose one.
-        Combo柱負担樹種.Text = Text4
+        Combo柱負担樹種.Text = ml.Text4
 
     End Sub
 
@@ -340,20 +340,20 @@ Partial Public Class maincad
 
         If Kaidate = 0 Then
 
-            Text簡易重量１階階高.Text = Text7
-            Text簡易重量１階床面積.Text = Text8
+            Text簡易重量１階階高.Text = ml.Text7
+            Text簡易重量１階床面積.Text = ml.Text8
 
         ElseIf Kaidate = 1 Then
 
-            Text簡易重量１階階高.Text = Text7
-            Text簡易重量１階床面積.Text = Text8
-            Text簡易重量２階階高.Text = Text9
-            Text簡易重量２階床面積.Text = Text10
+            Text簡易重量１階階高.Text = ml.Text7
+            Text簡易重量１階床面積.Text = ml.Text8
+            Text簡易重量２階階高.Text = ml.Text9
+            Text簡易重量２階床面積.Text = ml.Text10
         End If
 
-        Text簡易重量１階短辺.Text = MathFloor1
-        Text簡易重量１階長辺.Text = MathFloor2
-        Text簡易重量外壁開口率.Text = Text5
+        Text簡易重量１階短辺.Text = ml.MathFloor1
+        Text簡易重量１階長辺.Text = ml.MathFloor2
+        Text簡易重量外壁開口率.Text = ml.Text5
 
     End Sub
 
@@ -376,7 +376,7 @@ Partial Public Class maincad
         ' 計算ツールChk.
         If Val(Text柱負担１階短辺.Text) = 6 And Val(Text柱負担１階長辺.Text) = 16.5 Then
 
-            MessageBox.Show(KabeColorRemarks, Trimer, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.KabeColorRemarks, ml.Trimer, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
 
             Text柱負担１階短辺.Text = ""
             Text柱負担１階長辺.Text = ""
@@ -395,17 +395,17 @@ Partial Public Class maincad
             test27 = Math.Abs(MaxWidthY1(1) - MaxWidthY2(1)) / 1000
 
             If test271 = 0.0 Then
-                MessageBox.Show(KabeDirections, TrimerWarning, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.KabeDirections, ml.TrimerWarning, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
 
 
                 Exit Sub
             Else
                 If test271 <= test27 Then
-                    Text柱負担１階短辺.Text = Format(test271, Mid2)
-                    Text柱負担１階長辺.Text = Format(test27, Mid2)
+                    Text柱負担１階短辺.Text = Format(test271, ml.Mid2)
+                    Text柱負担１階長辺.Text = Format(test27, ml.Mid2)
                 Else
-                    Text柱負担１階短辺.Text = Format(test27, Mid2)
-                    Text柱負担１階長辺.Text = Format(test271, Mid2)
+                    Text柱負担１階短辺.Text = Format(test27, ml.Mid2)
+                    Text柱負担１階長辺.Text = Format(test271, ml.Mid2)
                 End If
             End If
             If Kaidate = 1 Then
@@ -416,19 +416,19 @@ Partial Public Class maincad
                 test27 = Math.Abs(MaxWidthY1(2) - MaxWidthY2(2)) / 1000
 
                 If test271 <= test27 Then
-                    Text柱負担２階短辺.Text = Format(test271, Mid2)
-                    Text柱負担２階長辺.Text = Format(test27, Mid2)
+                    Text柱負担２階短辺.Text = Format(test271, ml.Mid2)
+                    Text柱負担２階長辺.Text = Format(test27, ml.Mid2)
                 Else
-                    Text柱負担２階短辺.Text = Format(test27, Mid2)
-                    Text柱負担２階長辺.Text = Format(test271, Mid2)
+                    Text柱負担２階短辺.Text = Format(test27, ml.Mid2)
+                    Text柱負担２階長辺.Text = Format(test271, ml.Mid2)
                 End If
             End If
         Else
-            MessageBox.Show(iekazuvbcrlfvbcrlf, Trimer, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.iekazuvbcrlfvbcrlf, ml.Trimer, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
 
 
-            Text柱負担１階短辺.Text = MathFloor1
-            Text柱負担１階長辺.Text = MathFloor2
+            Text柱負担１階短辺.Text = ml.MathFloor1
+            Text柱負担１階長辺.Text = ml.MathFloor2
 
             Text柱負担２階短辺.Enabled = False
             Text柱負担２階長辺.Enabled = False
@@ -486,19 +486,19 @@ Partial Public Class maincad
         Label柱負担１径２階座屈.Text = ""
         Label柱負担１径１階細長比.Text = ""
         Label柱負担１径２階細長比.Text = ""
-        Text柱負担面積.Text = Text3
-        Label柱負担１径負担面積.Text = Text3
+        Text柱負担面積.Text = ml.Text3
+        Label柱負担１径負担面積.Text = ml.Text3
 
         If Kaidate = 0 Then
 
-            Label柱負担１径１階基準強度.Text = Textb3
+            Label柱負担１径１階基準強度.Text = ml.Textb3
 
         ElseIf Kaidate = 1 Then
-            Label柱負担１径１階基準強度.Text = Textb3
-            Label柱負担１径２階基準強度.Text = Textb3
+            Label柱負担１径１階基準強度.Text = ml.Textb3
+            Label柱負担１径２階基準強度.Text = ml.Textb3
         End If
 
-        Combo柱負担樹種.Text = Text4
+        Combo柱負担樹種.Text = ml.Text4
 
     End Sub
 

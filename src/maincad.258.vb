@@ -27,7 +27,7 @@ Partial Public Class maincad
             If Val(Label柱負担３径２階外任11.Text) < Val(Label柱負担３径２階外面積.Text) Then
                 ' MessageBox.Show blocks until the user closes the box, so the highlight is
                 ' cleared only after the warning is dismissed.
-                MessageBox.Show(教21, 建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.教21, ml.建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 ' Clearing here, not just warning, keeps a value below the floor area from staying
                 ' highlighted, even if it was highlighted before the area grew.
                 Me.Label柱負担３径２階外任11.BackColor = Color.FromKnownColor(KnownColor.Window)
@@ -62,7 +62,7 @@ Partial Public Class maincad
         ' 建物概要で入力された座標が建物面積から求められた時の面積以外の時
         If Val(Label柱負担３径２階外面積.Text) > 0 Then
             If Val(Label柱負担３径２階外任21.Text) < Val(Label柱負担３径２階外面積.Text) Then
-                MessageBox.Show(教21, 建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.教21, ml.建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 Me.Label柱負担３径２階外任21.BackColor = Color.FromKnownColor(KnownColor.Window)
                 Exit Sub
             End If
@@ -86,7 +86,7 @@ Partial Public Class maincad
         ' 建物概要で入力された座標が建物面積から求められた時の面積以外の時
         If Val(Label柱負担３径２階外面積.Text) > 0 Then
             If Val(Label柱負担３径２階外1052.Text) < Val(Label柱負担３径２階外面積.Text) Then
-                MessageBox.Show(教21, 建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.教21, ml.建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 Me.Label柱負担３径２階外1052.BackColor = Color.FromKnownColor(KnownColor.Window)
                 Exit Sub
             End If
@@ -111,7 +111,7 @@ Partial Public Class maincad
         ' 建物概要で入力された座標が建物面積から求められた時の面積以外の時
         If Val(Label柱負担３径２階外面積.Text) > 0 Then
             If Val(Label柱負担３径２階外1202.Text) < Val(Label柱負担３径２階外面積.Text) Then
-                MessageBox.Show(教21, 建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.教21, ml.建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 Me.Label柱負担３径２階外1202.BackColor = Color.FromKnownColor(KnownColor.Window)
                 Exit Sub
             End If
@@ -135,7 +135,7 @@ Partial Public Class maincad
         ' 建物概要で入力された座標が建物面積から求められた時の面積以外の時
         If Val(Label柱負担３径２階外面積.Text) > 0 Then
             If Val(Label柱負担３径２階外任12.Text) < Val(Label柱負担３径２階外面積.Text) Then
-                MessageBox.Show(教21, 建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.教21, ml.建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 Me.Label柱負担３径２階外任12.BackColor = Color.FromKnownColor(KnownColor.Window)
                 Exit Sub
             End If
@@ -160,7 +160,7 @@ Partial Public Class maincad
         ' 建物概要で入力された座標が建物面積から求められた時の面積以外の時
         If Val(Label柱負担３径２階外面積.Text) > 0 Then
             If Val(Label柱負担３径２階外任22.Text) < Val(Label柱負担３径２階外面積.Text) Then
-                MessageBox.Show(教21, 建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.教21, ml.建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 Me.Label柱負担３径２階外任22.BackColor = Color.FromKnownColor(KnownColor.Window)
                 Exit Sub
             End If
@@ -185,7 +185,7 @@ Partial Public Class maincad
         ' 建物概要で入力された座標が建物面積から求められた時の面積以外の時
         If Val(Label柱負担３径２階外面積.Text) > 0 Then
             If Val(Label柱負担３径２階外1053.Text) < Val(Label柱負担３径２階外面積.Text) Then
-                MessageBox.Show(教21, 建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.教21, ml.建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 Me.Label柱負担３径２階外1053.BackColor = Color.FromKnownColor(KnownColor.Window)
                 Exit Sub
             End If
@@ -210,7 +210,7 @@ Partial Public Class maincad
         ' 建物概要で入力された座標が建物面積から求められた時の面積以外の時
         If Val(Label柱負担３径２階外面積.Text) > 0 Then
             If Val(Label柱負担３径２階外1203.Text) < Val(Label柱負担３径２階外面積.Text) Then
-                MessageBox.Show(教21, 建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.教21, ml.建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 Me.Label柱負担３径２階外1203.BackColor = Color.FromKnownColor(KnownColor.Window)
                 Exit Sub
             End If
@@ -234,7 +234,7 @@ Partial Public Class maincad
         ' 建物概要で入力された座標が建物面積から求められた時の面積以外の時
         If Val(Label柱負担３径２階外面積.Text) > 0 Then
             If Val(Label柱負担３径２階外任13.Text) < Val(Label柱負担３径２階外面積.Text) Then
-                MessageBox.Show(教21, 建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.教21, ml.建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 Me.Label柱負担３径２階外任13.BackColor = Color.FromKnownColor(KnownColor.Window)
                 Exit Sub
             End If
@@ -258,7 +258,7 @@ Partial Public Class maincad
         ' 建物概要で入力された座標が建物面積から求められた時の面積以外の時
         If Val(Label柱負担３径２階外面積.Text) > 0 Then
             If Val(Label柱負担３径２階外任23.Text) < Val(Label柱負担３径２階外面積.Text) Then
-                MessageBox.Show(教21, 建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.教21, ml.建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 Me.Label柱負担３径２階外任23.BackColor = Color.FromKnownColor(KnownColor.Window)
                 Exit Sub
             End If
@@ -283,7 +283,7 @@ Partial Public Class maincad
         ' 建物概要で入力された座標が建物面積から求められた時の面積以外の時
         If Val(Label柱負担３径２階内面積.Text) > 0 Then
             If Val(Label柱負担３径２階内1051.Text) < Val(Label柱負担３径２階内面積.Text) Then
-                MessageBox.Show(教21, 建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.教21, ml.建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 Me.Label柱負担３径２階内1051.BackColor = Color.FromKnownColor(KnownColor.Window)
                 Exit Sub
             End If
@@ -307,7 +307,7 @@ Partial Public Class maincad
         ' 建物概要で入力された座標が建物面積から求められた時の面積以外の時
         If Val(Label柱負担３径２階内面積.Text) > 0 Then
             If Val(Label柱負担３径２階内1201.Text) < Val(Label柱負担３径２階内面積.Text) Then
-                MessageBox.Show(教21, 建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.教21, ml.建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 Me.Label柱負担３径２階内1201.BackColor = Color.FromKnownColor(KnownColor.Window)
                 Exit Sub
             End If
@@ -332,7 +332,7 @@ Partial Public Class maincad
         ' 建物概要で入力された座標が建物面積から求められた時の面積以外の時
         If Val(Label柱負担３径２階内面積.Text) > 0 Then
             If Val(Label柱負担３径２階内任11.Text) < Val(Label柱負担３径２階内面積.Text) Then
-                MessageBox.Show(教21, 建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.教21, ml.建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 Me.Label柱負担３径２階内任11.BackColor = Color.FromKnownColor(KnownColor.Window)
                 Exit Sub
             End If
@@ -356,7 +356,7 @@ Partial Public Class maincad
         ' 建物概要で入力された座標が建物面積から求められた時の面積以外の時
         If Val(Label柱負担３径２階内面積.Text) > 0 Then
             If Val(Label柱負担３径２階内任21.Text) < Val(Label柱負担３径２階内面積.Text) Then
-                MessageBox.Show(教21, 建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.教21, ml.建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 Me.Label柱負担３径２階内任21.BackColor = Color.FromKnownColor(KnownColor.Window)
                 Exit Sub
             End If
@@ -380,7 +380,7 @@ Partial Public Class maincad
         ' 建物概要で入力された座標が建物面積から求められた時の面積以外の時
         If Val(Label柱負担３径２階内面積.Text) > 0 Then
             If Val(Label柱負担３径２階内1052.Text) < Val(Label柱負担３径２階内面積.Text) Then
-                MessageBox.Show(教21, 建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.教21, ml.建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 Me.Label柱負担３径２階内1052.BackColor = Color.FromKnownColor(KnownColor.Window)
                 Exit Sub
             End If
@@ -405,7 +405,7 @@ Partial Public Class maincad
         ' 建物概要で入力された座標が建物面積から求められた時の面積以外の時
         If Val(Label柱負担３径２階内面積.Text) > 0 Then
             If Val(Label柱負担３径２階内1202.Text) < Val(Label柱負担３径２階内面積.Text) Then
-                MessageBox.Show(教21, 建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.教21, ml.建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 Me.Label柱負担３径２階内1202.BackColor = Color.FromKnownColor(KnownColor.Window)
                 Exit Sub
             End If
@@ -430,7 +430,7 @@ Partial Public Class maincad
         ' 建物概要で入力された座標が建物面積から求められた時の面積以外の時
         If Val(Label柱負担３径２階内面積.Text) > 0 Then
             If Val(Label柱負担３径２階内任12.Text) < Val(Label柱負担３径２階内面積.Text) Then
-                MessageBox.Show(教21, 建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.教21, ml.建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 Me.Label柱負担３径２階内任12.BackColor = Color.FromKnownColor(KnownColor.Window)
                 Exit Sub
             End If
@@ -454,7 +454,7 @@ Partial Public Class maincad
         ' 建物概要で入力された座標が建物面積から求められた時の面積以外の時
         If Val(Label柱負担３径２階内面積.Text) > 0 Then
             If Val(Label柱負担３径２階内任22.Text) < Val(Label柱負担３径２階内面積.Text) Then
-                MessageBox.Show(教21, 建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.教21, ml.建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 Me.Label柱負担３径２階内任22.BackColor = Color.FromKnownColor(KnownColor.Window)
                 Exit Sub
             End If
@@ -478,7 +478,7 @@ Partial Public Class maincad
         ' 建物概要で入力された座標が建物面積から求められた時の面積以外の時
         If Val(Label柱負担３径２階内面積.Text) > 0 Then
             If Val(Label柱負担３径２階内1053.Text) < Val(Label柱負担３径２階内面積.Text) Then
-                MessageBox.Show(教21, 建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.教21, ml.建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 Me.Label柱負担３径２階内1053.BackColor = Color.FromKnownColor(KnownColor.Window)
                 Exit Sub
             End If
@@ -502,7 +502,7 @@ Partial Public Class maincad
         ' 建物概要で入力された座標が建物面積から求められた時の面積以外の時
         If Val(Label柱負担３径２階内面積.Text) > 0 Then
             If Val(Label柱負担３径２階内1203.Text) < Val(Label柱負担３径２階内面積.Text) Then
-                MessageBox.Show(教21, 建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.教21, ml.建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 Me.Label柱負担３径２階内1203.BackColor = Color.FromKnownColor(KnownColor.Window)
                 Exit Sub
             End If
@@ -527,7 +527,7 @@ Partial Public Class maincad
         ' 建物概要で入力された座標が建物面積から求められた時の面積以外の時
         If Val(Label柱負担３径２階内面積.Text) > 0 Then
             If Val(Label柱負担３径２階内任13.Text) < Val(Label柱負担３径２階内面積.Text) Then
-                MessageBox.Show(教21, 建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.教21, ml.建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 Me.Label柱負担３径２階内任13.BackColor = Color.FromKnownColor(KnownColor.Window)
                 Exit Sub
             End If
@@ -551,7 +551,7 @@ Partial Public Class maincad
         ' 建物概要で入力された座標が建物面積から求められた時の面積以外の時
         If Val(Label柱負担３径２階内面積.Text) > 0 Then
             If Val(Label柱負担３径２階内任23.Text) < Val(Label柱負担３径２階内面積.Text) Then
-                MessageBox.Show(教21, 建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.教21, ml.建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 Me.Label柱負担３径２階内任23.BackColor = Color.FromKnownColor(KnownColor.Window)
                 Exit Sub
             End If
@@ -579,7 +579,7 @@ Partial Public Class maincad
             If Val(Label柱負担３径１階外1051.Text) < Val(Label柱負担３径１階外面積.Text) Then
                 ' 教21 and 建め are shared by every handler here, so changing them changes every area
                 ' warning at once.
-                MessageBox.Show(教21, 建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.教21, ml.建め, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 Me.Label柱負担３径１階外1051.BackColor = Color.FromKnownColor(KnownColor.Window)
                 Exit Sub
             End If

@@ -1,5 +1,10 @@
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
+    Private r370 As Object
+    Private r373 As Object
+    Private r388 As Object
+    Private r357 As Object
+    Private r358 As Object
 
     ''' <summary>
     ''' Reduces bracing-wall multipliers for walls on storeys taller than 3200 mm. For each
@@ -62,7 +67,7 @@ Partial Public Class maincad
         ' shown. So the main loop only runs when at least one storey box exceeds 3200.
         If mh.Kaidate = 0 And Val(Text階高平家.Text) <= 3200 Then
             If hikikae = 1 Then
-                If MessageBox.Show(qhy59, ue49, _
+                If MessageBox.Show(ml.qhy59, ml.ue49, _
                       MessageBoxButtons.YesNo, _
                       MessageBoxIcon.Question, _
                       MessageBoxDefaultButton.Button1) = _
@@ -74,7 +79,7 @@ Partial Public Class maincad
                     Exit Sub
                 End If
             Else
-                MessageBox.Show(qhz0, "注意", _
+                MessageBox.Show(ml.qhz0, "注意", _
                             MessageBoxButtons.OK, _
                             MessageBoxIcon.Warning, _
                             MessageBoxDefaultButton.Button1)
@@ -82,7 +87,7 @@ Partial Public Class maincad
             End If
         ElseIf mh.Kaidate = 1 And Val(Text階高１階.Text) <= 3200 And Val(Text階高２階.Text) <= 3200 Then
             If hikikae = 1 Then
-                If MessageBox.Show(qhy59, ue49, _
+                If MessageBox.Show(ml.qhy59, ml.ue49, _
                       MessageBoxButtons.YesNo, _
                       MessageBoxIcon.Question, _
                       MessageBoxDefaultButton.Button1) = _
@@ -94,7 +99,7 @@ Partial Public Class maincad
                     Exit Sub
                 End If
             Else
-                MessageBox.Show(qhz0, "注意", _
+                MessageBox.Show(ml.qhz0, "注意", _
                             MessageBoxButtons.OK, _
                             MessageBoxIcon.Warning, _
                             MessageBoxDefaultButton.Button1)
@@ -104,13 +109,13 @@ Partial Public Class maincad
 
         ' Storey heights above 3500 mm need a confirmation before the routine goes on.
         If mh.Kaidate = 0 And Val(Text階高平家.Text) > 3500 Then
-            If MessageBox.Show(qhz_, ue49, _
+            If MessageBox.Show(ml.qhz_, ml.ue49, _
                      MessageBoxButtons.YesNo, _
                      MessageBoxIcon.Question, _
                      MessageBoxDefaultButton.Button1) <> _
                      Windows.Forms.DialogResult.Yes Then Exit Sub
         ElseIf (mh.Kaidate = 1 And Val(Text階高１階.Text) > 3500) Or Val(Text階高２階.Text) > 3500 Then
-            If MessageBox.Show(qhz_, ue49, _
+            If MessageBox.Show(ml.qhz_, ml.ue49, _
                    MessageBoxButtons.YesNo, _
                    MessageBoxIcon.Question, _
                    MessageBoxDefaultButton.Button1) <> _
@@ -132,7 +137,7 @@ Partial Public Class maincad
         ' Yes applies the storey height to every wall. No lets a wall's own height in column 5
         ' replace the storey height when it is above 3.2 m, and those walls are counted in
         ' hikikaeCnt. Cancel leaves the two tables already cleared, with zero counts.
-        Select Case MessageBox.Show(qiw, ue49, _
+        Select Case MessageBox.Show(ml.qiw, ml.ue49, _
                               MessageBoxButtons.YesNoCancel, _
                               MessageBoxIcon.Question, _
                               MessageBoxDefaultButton.Button1)
@@ -249,17 +254,17 @@ Partial Public Class maincad
                             tokusyuBairitu = Val(mh.KabeYoso(kabeNo, 13))
                         End If
                         If tokusyuBairitu = 0 Then
-                            ListBox6.Items.Add(ue85 & Format(kabeBairitu, ue81) & ue86)
+                            ListBox6.Items.Add(ml.ue85 & Format(kabeBairitu, ml.ue81) & ml.ue86)
                         Else
-                            ListBox6.Items.Add(ue85 & Format(kabeBairitu, ue81) & ue86 & Format(tokusyuBairitu, ue81))
+                            ListBox6.Items.Add(ml.ue85 & Format(kabeBairitu, ml.ue81) & ml.ue86 & Format(tokusyuBairitu, ml.ue81))
                         End If
                     End If
 
 
                     ' Columns 0–2 hold up to three element names, and empty ones are left out.
-                    If mh.KabeYoso(kabeNo, 0) <> "" Then ListBox6.Items.Add(ue21 & mh.KabeYoso(kabeNo, 0))
-                    If mh.KabeYoso(kabeNo, 1) <> "" Then ListBox6.Items.Add(ue21 & mh.KabeYoso(kabeNo, 1))
-                    If mh.KabeYoso(kabeNo, 2) <> "" Then ListBox6.Items.Add(ue21 & mh.KabeYoso(kabeNo, 2))
+                    If mh.KabeYoso(kabeNo, 0) <> "" Then ListBox6.Items.Add(ml.ue21 & mh.KabeYoso(kabeNo, 0))
+                    If mh.KabeYoso(kabeNo, 1) <> "" Then ListBox6.Items.Add(ml.ue21 & mh.KabeYoso(kabeNo, 1))
+                    If mh.KabeYoso(kabeNo, 2) <> "" Then ListBox6.Items.Add(ml.ue21 & mh.KabeYoso(kabeNo, 2))
 
 
                     ' The scan stops at the first item containing uew or ue_, and itemText
@@ -267,7 +272,7 @@ Partial Public Class maincad
                     ' nothing that this routine reduces.
                     For jj = 0 To ListBox6.Items.Count - 1
                         itemText = Trim(ListBox6.Items(jj).ToString)
-                        If InStr(itemText, uew, CompareMethod.Binary) > 0 Or InStr(itemText, ue_, CompareMethod.Binary) > 0 Then
+                        If InStr(itemText, ml.uew, CompareMethod.Binary) > 0 Or InStr(itemText, ml.ue_, CompareMethod.Binary) > 0 Then
                             GoTo j1
                         End If
                     Next
@@ -281,28 +286,28 @@ j1:
                     ' Which marker the matched item holds picks the table of bracing values:
                     ' 1, 1.5, 2, 3 for uey and 2, 3, 4, 5 for ue_. An item that also contains
                     ' the ml.kgr() string skips the wall.
-                    If InStr(itemText, uey, CompareMethod.Binary) > 0 Then
+                    If InStr(itemText, ml.uey, CompareMethod.Binary) > 0 Then
                         If InStr(itemText, ml.kgr(), CompareMethod.Binary) > 0 Then
                             GoTo j9
-                        ElseIf InStr(itemText, ueu, CompareMethod.Binary) > 0 Then
+                        ElseIf InStr(itemText, ml.ueu, CompareMethod.Binary) > 0 Then
                             sujikai = 1
-                        ElseIf InStr(itemText, ueR, CompareMethod.Binary) > 0 Then
+                        ElseIf InStr(itemText, ml.ueR, CompareMethod.Binary) > 0 Then
                             sujikai = 1.5
-                        ElseIf InStr(itemText, ueh, CompareMethod.Binary) > 0 Then
+                        ElseIf InStr(itemText, ml.ueh, CompareMethod.Binary) > 0 Then
                             sujikai = 2
-                        ElseIf InStr(itemText, ueB, CompareMethod.Binary) > 0 Then
+                        ElseIf InStr(itemText, ml.ueB, CompareMethod.Binary) > 0 Then
                             sujikai = 3
                         End If
-                    ElseIf InStr(itemText, ue_, CompareMethod.Binary) > 0 Then
+                    ElseIf InStr(itemText, ml.ue_, CompareMethod.Binary) > 0 Then
                         If InStr(itemText, ml.kgr(), CompareMethod.Binary) > 0 Then
                             GoTo j9
-                        ElseIf InStr(itemText, ueu, CompareMethod.Binary) > 0 Then
+                        ElseIf InStr(itemText, ml.ueu, CompareMethod.Binary) > 0 Then
                             sujikai = 2
-                        ElseIf InStr(itemText, ueR, CompareMethod.Binary) > 0 Then
+                        ElseIf InStr(itemText, ml.ueR, CompareMethod.Binary) > 0 Then
                             sujikai = 3
-                        ElseIf InStr(itemText, ueh, CompareMethod.Binary) > 0 Then
+                        ElseIf InStr(itemText, ml.ueh, CompareMethod.Binary) > 0 Then
                             sujikai = 4
-                        ElseIf InStr(itemText, ueB, CompareMethod.Binary) > 0 Then
+                        ElseIf InStr(itemText, ml.ueB, CompareMethod.Binary) > 0 Then
                             sujikai = 5
                         End If
                     End If
@@ -605,345 +610,345 @@ j0c:
                     ' strings for the wall. Totals off the half-step grid, or above 5, add
                     ' nothing, so the scan below finds no match and the wall is skipped.
                     If (mh.CadData(ii, 9) * 2 - 1) = 0 Then
-                        ListBox6.Items.Add(r354)
+                        ListBox6.Items.Add(ml.r354)
                         ' The TutinuriKABEChk and Tekkin9Chk settings choose between
                         ' alternative description strings for the same index and type code.
                         If mh.TutinuriKABEChk = True Then
-                            ListBox6.Items.Add(r360)
+                            ListBox6.Items.Add(ml.r360)
                         Else
-                            ListBox6.Items.Add(r359)
+                            ListBox6.Items.Add(ml.r359)
                         End If
 
                     ElseIf (mh.CadData(ii, 9) * 2 - 1) = 1 Then
 
-                        ListBox6.Items.Add(r355)
+                        ListBox6.Items.Add(ml.r355)
 
                         If mh.CadData(ii, 10) = 1 Or mh.CadData(ii, 10) = 2 Then
                             If mh.Tekkin9Chk = True Then
-                                ListBox6.Items.Add(r381)
+                                ListBox6.Items.Add(ml.r381)
                             Else
-                                ListBox6.Items.Add(r380)
+                                ListBox6.Items.Add(ml.r380)
                             End If
                         ElseIf mh.CadData(ii, 10) = 4 Then
-                            ListBox6.Items.Add(lub)
+                            ListBox6.Items.Add(ml.lub)
                         End If
 
                     ElseIf (mh.CadData(ii, 9) * 2 - 1) = 2 Then
                         ListBox6.Items.Add(ml.м())
                         If mh.CadData(ii, 10) = 1 Or mh.CadData(ii, 10) = 2 Then
-                            ListBox6.Items.Add(ue65)
+                            ListBox6.Items.Add(ml.ue65)
                         ElseIf mh.CadData(ii, 10) = 4 Then
-                            ListBox6.Items.Add(lub)
+                            ListBox6.Items.Add(ml.lub)
                         ElseIf mh.CadData(ii, 10) = 5 Or mh.CadData(ii, 10) = 6 Then
                             If mh.TutinuriKABEChk = True Then
                                 If mh.Tekkin9Chk = True Then
-                                    ListBox6.Items.Add(r381)
+                                    ListBox6.Items.Add(ml.r381)
                                 Else
-                                    ListBox6.Items.Add(r380)
+                                    ListBox6.Items.Add(ml.r380)
                                 End If
-                                ListBox6.Items.Add(lug)
+                                ListBox6.Items.Add(ml.lug)
                             Else
                                 If mh.Tekkin9Chk = True Then
-                                    ListBox6.Items.Add(r381)
+                                    ListBox6.Items.Add(ml.r381)
                                 Else
-                                    ListBox6.Items.Add(r380)
+                                    ListBox6.Items.Add(ml.r380)
                                 End If
-                                ListBox6.Items.Add(r359)
+                                ListBox6.Items.Add(ml.r359)
                             End If
                         ElseIf mh.CadData(ii, 10) = 8 Then
                             If mh.TutinuriKABEChk = True Then
-                                ListBox6.Items.Add(lub)
-                                ListBox6.Items.Add(r360)
+                                ListBox6.Items.Add(ml.lub)
+                                ListBox6.Items.Add(ml.r360)
                             Else
-                                ListBox6.Items.Add(lub)
-                                ListBox6.Items.Add(r359)
+                                ListBox6.Items.Add(ml.lub)
+                                ListBox6.Items.Add(ml.r359)
                             End If
                         End If
 
                     ElseIf (mh.CadData(ii, 9) * 2 - 1) = 3 Then
-                        ListBox6.Items.Add(r361)
+                        ListBox6.Items.Add(ml.r361)
                         If mh.CadData(ii, 10) = 1 Or mh.CadData(ii, 10) = 2 Then
-                            ListBox6.Items.Add(uex)
+                            ListBox6.Items.Add(ml.uex)
                         ElseIf mh.CadData(ii, 10) = 3 Then
                             If mh.Tekkin9Chk = True Then
-                                ListBox6.Items.Add(r501)
+                                ListBox6.Items.Add(ml.r501)
                             Else
-                                ListBox6.Items.Add(r502)
+                                ListBox6.Items.Add(ml.r502)
                             End If
                         ElseIf mh.CadData(ii, 10) = 4 Then
-                            ListBox6.Items.Add(lub)
+                            ListBox6.Items.Add(ml.lub)
                         ElseIf mh.CadData(ii, 10) = 5 Or mh.CadData(ii, 10) = 6 Then
                             If mh.TutinuriKABEChk = True Then
-                                ListBox6.Items.Add(ue65)
-                                ListBox6.Items.Add(lug)
+                                ListBox6.Items.Add(ml.ue65)
+                                ListBox6.Items.Add(ml.lug)
                             Else
-                                ListBox6.Items.Add(ue65)
-                                ListBox6.Items.Add(r359)
+                                ListBox6.Items.Add(ml.ue65)
+                                ListBox6.Items.Add(ml.r359)
                             End If
                         ElseIf mh.CadData(ii, 10) = 8 Then
                             If mh.TutinuriKABEChk = True Then
-                                ListBox6.Items.Add(lub)
-                                ListBox6.Items.Add(r360)
+                                ListBox6.Items.Add(ml.lub)
+                                ListBox6.Items.Add(ml.r360)
                             Else
-                                ListBox6.Items.Add(lub)
-                                ListBox6.Items.Add(r359)
+                                ListBox6.Items.Add(ml.lub)
+                                ListBox6.Items.Add(ml.r359)
                             End If
                         End If
 
 
                     ElseIf (mh.CadData(ii, 9) * 2 - 1) = 4 Then
-                        ListBox6.Items.Add(r362)
+                        ListBox6.Items.Add(ml.r362)
                         If mh.CadData(ii, 10) = 4 Then
-                            ListBox6.Items.Add(lub)
+                            ListBox6.Items.Add(ml.lub)
                         ElseIf mh.CadData(ii, 10) = 5 Or mh.CadData(ii, 10) = 6 Then
                             If mh.TutinuriKABEChk = True Then
-                                ListBox6.Items.Add(uex)
-                                ListBox6.Items.Add(lug)
+                                ListBox6.Items.Add(ml.uex)
+                                ListBox6.Items.Add(ml.lug)
                             Else
-                                ListBox6.Items.Add(uex)
-                                ListBox6.Items.Add(r359)
+                                ListBox6.Items.Add(ml.uex)
+                                ListBox6.Items.Add(ml.r359)
                             End If
                         ElseIf mh.CadData(ii, 10) = 7 Then
                             If mh.TutinuriKABEChk = True Then
                                 If mh.Tekkin9Chk = True Then
-                                    ListBox6.Items.Add(r501)
+                                    ListBox6.Items.Add(ml.r501)
                                 Else
-                                    ListBox6.Items.Add(r502)
+                                    ListBox6.Items.Add(ml.r502)
                                 End If
-                                ListBox6.Items.Add(lug)
+                                ListBox6.Items.Add(ml.lug)
                             Else
                                 If mh.Tekkin9Chk = True Then
-                                    ListBox6.Items.Add(r501)
+                                    ListBox6.Items.Add(ml.r501)
                                 Else
-                                    ListBox6.Items.Add(r502)
+                                    ListBox6.Items.Add(ml.r502)
                                 End If
-                                ListBox6.Items.Add(r359)
+                                ListBox6.Items.Add(ml.r359)
                             End If
                         ElseIf mh.CadData(ii, 10) = 8 Then
                             If mh.TutinuriKABEChk = True Then
-                                ListBox6.Items.Add(lub)
-                                ListBox6.Items.Add(r360)
+                                ListBox6.Items.Add(ml.lub)
+                                ListBox6.Items.Add(ml.r360)
                             Else
-                                ListBox6.Items.Add(lub)
-                                ListBox6.Items.Add(r359)
+                                ListBox6.Items.Add(ml.lub)
+                                ListBox6.Items.Add(ml.r359)
                             End If
                         ElseIf mh.CadData(ii, 10) = 9 Or mh.CadData(ii, 10) = 10 Then
-                            ListBox6.Items.Add(ue65)
-                            ListBox6.Items.Add(lub)
+                            ListBox6.Items.Add(ml.ue65)
+                            ListBox6.Items.Add(ml.lub)
                         End If
 
                     ElseIf (mh.CadData(ii, 9) * 2 - 1) = 5 Then
-                        ListBox6.Items.Add(r364)
+                        ListBox6.Items.Add(ml.r364)
                         If mh.CadData(ii, 10) = 1 Or mh.CadData(ii, 10) = 2 Then
-                            ListBox6.Items.Add(ueq)
+                            ListBox6.Items.Add(ml.ueq)
                         ElseIf mh.CadData(ii, 10) = 3 Then
-                            ListBox6.Items.Add(ur3)
+                            ListBox6.Items.Add(ml.ur3)
                         ElseIf mh.CadData(ii, 10) = 4 Then
-                            ListBox6.Items.Add(lub)
+                            ListBox6.Items.Add(ml.lub)
                         ElseIf mh.CadData(ii, 10) = 8 Then
                             If mh.TutinuriKABEChk = True Then
-                                ListBox6.Items.Add(lub)
-                                ListBox6.Items.Add(r360)
+                                ListBox6.Items.Add(ml.lub)
+                                ListBox6.Items.Add(ml.r360)
                             Else
-                                ListBox6.Items.Add(lub)
-                                ListBox6.Items.Add(r359)
+                                ListBox6.Items.Add(ml.lub)
+                                ListBox6.Items.Add(ml.r359)
                             End If
                         ElseIf mh.CadData(ii, 10) = 9 Or mh.CadData(ii, 10) = 10 Then
-                            ListBox6.Items.Add(uex)
-                            ListBox6.Items.Add(lub)
+                            ListBox6.Items.Add(ml.uex)
+                            ListBox6.Items.Add(ml.lub)
                         ElseIf mh.CadData(ii, 10) = 12 Or mh.CadData(ii, 10) = 13 Then
                             If mh.TutinuriKABEChk = True Then
-                                ListBox6.Items.Add(ue65)
-                                ListBox6.Items.Add(lub)
-                                ListBox6.Items.Add(lug)
+                                ListBox6.Items.Add(ml.ue65)
+                                ListBox6.Items.Add(ml.lub)
+                                ListBox6.Items.Add(ml.lug)
                             Else
-                                ListBox6.Items.Add(ue65)
-                                ListBox6.Items.Add(lub)
-                                ListBox6.Items.Add(r359)
+                                ListBox6.Items.Add(ml.ue65)
+                                ListBox6.Items.Add(ml.lub)
+                                ListBox6.Items.Add(ml.r359)
                             End If
                         ElseIf mh.CadData(ii, 10) = 14 Or mh.CadData(ii, 10) = 15 Then
-                            ListBox6.Items.Add(ue65)
-                            ListBox6.Items.Add(lub)
+                            ListBox6.Items.Add(ml.ue65)
+                            ListBox6.Items.Add(ml.lub)
                         End If
 
                     ElseIf (mh.CadData(ii, 9) * 2 - 1) = 6 Then
-                        ListBox6.Items.Add(r365)
+                        ListBox6.Items.Add(ml.r365)
                         If mh.CadData(ii, 10) = 5 Or mh.CadData(ii, 10) = 6 Then
                             If mh.TutinuriKABEChk = True Then
-                                ListBox6.Items.Add(ueq)
-                                ListBox6.Items.Add(lug)
+                                ListBox6.Items.Add(ml.ueq)
+                                ListBox6.Items.Add(ml.lug)
                             Else
-                                ListBox6.Items.Add(ueq)
-                                ListBox6.Items.Add(r359)
+                                ListBox6.Items.Add(ml.ueq)
+                                ListBox6.Items.Add(ml.r359)
                             End If
                         ElseIf mh.CadData(ii, 10) = 7 Then
                             If mh.TutinuriKABEChk = True Then
-                                ListBox6.Items.Add(ur3)
-                                ListBox6.Items.Add(lug)
+                                ListBox6.Items.Add(ml.ur3)
+                                ListBox6.Items.Add(ml.lug)
                             Else
-                                ListBox6.Items.Add(ur3)
-                                ListBox6.Items.Add(r359)
+                                ListBox6.Items.Add(ml.ur3)
+                                ListBox6.Items.Add(ml.r359)
                             End If
                         ElseIf mh.CadData(ii, 10) = 8 Then
                             If mh.TutinuriKABEChk = True Then
-                                ListBox6.Items.Add(lub)
-                                ListBox6.Items.Add(r360)
+                                ListBox6.Items.Add(ml.lub)
+                                ListBox6.Items.Add(ml.r360)
                             Else
-                                ListBox6.Items.Add(lub)
-                                ListBox6.Items.Add(r359)
+                                ListBox6.Items.Add(ml.lub)
+                                ListBox6.Items.Add(ml.r359)
                             End If
                         ElseIf mh.CadData(ii, 10) = 9 Or mh.CadData(ii, 10) = 10 Then
                             If mh.TutinuriKABEChk = True Then
-                                ListBox6.Items.Add(uex)
-                                ListBox6.Items.Add(lug)
+                                ListBox6.Items.Add(ml.uex)
+                                ListBox6.Items.Add(ml.lug)
                             Else
                                 ListBox6.Items.Add(ml.ѕ())
-                                ListBox6.Items.Add(r359)
+                                ListBox6.Items.Add(ml.r359)
                             End If
                         ElseIf mh.CadData(ii, 10) = 12 Or mh.CadData(ii, 10) = 13 Then
                             If mh.TutinuriKABEChk = True Then
-                                ListBox6.Items.Add(ue65)
-                                ListBox6.Items.Add(lub)
-                                ListBox6.Items.Add(lug)
+                                ListBox6.Items.Add(ml.ue65)
+                                ListBox6.Items.Add(ml.lub)
+                                ListBox6.Items.Add(ml.lug)
                             Else
-                                ListBox6.Items.Add(ue65)
-                                ListBox6.Items.Add(lub)
-                                ListBox6.Items.Add(r359)
+                                ListBox6.Items.Add(ml.ue65)
+                                ListBox6.Items.Add(ml.lub)
+                                ListBox6.Items.Add(ml.r359)
                             End If
                         ElseIf mh.CadData(ii, 10) = 14 Or mh.CadData(ii, 10) = 15 Then
-                            ListBox6.Items.Add(ue65)
-                            ListBox6.Items.Add(lub)
+                            ListBox6.Items.Add(ml.ue65)
+                            ListBox6.Items.Add(ml.lub)
                         ElseIf mh.CadData(ii, 10) = 16 Or mh.CadData(ii, 10) = 17 Then
                             If mh.TutinuriKABEChk = True Then
-                                ListBox6.Items.Add(uex)
-                                ListBox6.Items.Add(lub)
-                                ListBox6.Items.Add(lug)
+                                ListBox6.Items.Add(ml.uex)
+                                ListBox6.Items.Add(ml.lub)
+                                ListBox6.Items.Add(ml.lug)
                             Else
-                                ListBox6.Items.Add(uex)
-                                ListBox6.Items.Add(lub)
-                                ListBox6.Items.Add(r359)
+                                ListBox6.Items.Add(ml.uex)
+                                ListBox6.Items.Add(ml.lub)
+                                ListBox6.Items.Add(ml.r359)
                             End If
                         ElseIf mh.CadData(ii, 10) = 4 Then
-                            ListBox6.Items.Add(lub)
+                            ListBox6.Items.Add(ml.lub)
                         End If
 
                     ElseIf (mh.CadData(ii, 9) * 2 - 1) = 7 Then
-                        ListBox6.Items.Add(r366)
+                        ListBox6.Items.Add(ml.r366)
                         If mh.CadData(ii, 10) = 3 Then
-                            ListBox6.Items.Add(ur5)
+                            ListBox6.Items.Add(ml.ur5)
                         ElseIf mh.CadData(ii, 10) = 4 Then
-                            ListBox6.Items.Add(lub)
+                            ListBox6.Items.Add(ml.lub)
                         ElseIf mh.CadData(ii, 10) = 8 Then
                             If mh.TutinuriKABEChk = True Then
-                                ListBox6.Items.Add(lub)
-                                ListBox6.Items.Add(r360)
+                                ListBox6.Items.Add(ml.lub)
+                                ListBox6.Items.Add(ml.r360)
                             Else
-                                ListBox6.Items.Add(lub)
-                                ListBox6.Items.Add(r359)
+                                ListBox6.Items.Add(ml.lub)
+                                ListBox6.Items.Add(ml.r359)
                             End If
                         ElseIf mh.CadData(ii, 10) = 9 Or mh.CadData(ii, 10) = 10 Then
-                            ListBox6.Items.Add(ue65)
-                            ListBox6.Items.Add(lub)
+                            ListBox6.Items.Add(ml.ue65)
+                            ListBox6.Items.Add(ml.lub)
                         ElseIf mh.CadData(ii, 10) = 11 Then
-                            ListBox6.Items.Add(ur3)
-                            ListBox6.Items.Add(lub)
+                            ListBox6.Items.Add(ml.ur3)
+                            ListBox6.Items.Add(ml.lub)
                         ElseIf mh.CadData(ii, 10) = 12 Or mh.CadData(ii, 10) = 13 Then
                             If mh.TutinuriKABEChk = True Then
-                                ListBox6.Items.Add(ue65)
-                                ListBox6.Items.Add(lub)
-                                ListBox6.Items.Add(lug)
+                                ListBox6.Items.Add(ml.ue65)
+                                ListBox6.Items.Add(ml.lub)
+                                ListBox6.Items.Add(ml.lug)
                             Else
-                                ListBox6.Items.Add(ue65)
-                                ListBox6.Items.Add(lub)
-                                ListBox6.Items.Add(r359)
+                                ListBox6.Items.Add(ml.ue65)
+                                ListBox6.Items.Add(ml.lub)
+                                ListBox6.Items.Add(ml.r359)
                             End If
                         ElseIf mh.CadData(ii, 10) = 14 Or mh.CadData(ii, 10) = 15 Then
-                            ListBox6.Items.Add(uex)
-                            ListBox6.Items.Add(lub)
+                            ListBox6.Items.Add(ml.uex)
+                            ListBox6.Items.Add(ml.lub)
                         ElseIf mh.CadData(ii, 10) = 16 Or mh.CadData(ii, 10) = 17 Then
                             If mh.TutinuriKABEChk = True Then
-                                ListBox6.Items.Add(uex)
-                                ListBox6.Items.Add(lub)
-                                ListBox6.Items.Add(lug)
+                                ListBox6.Items.Add(ml.uex)
+                                ListBox6.Items.Add(ml.lub)
+                                ListBox6.Items.Add(ml.lug)
                             Else
-                                ListBox6.Items.Add(uex)
-                                ListBox6.Items.Add(lub)
-                                ListBox6.Items.Add(r359)
+                                ListBox6.Items.Add(ml.uex)
+                                ListBox6.Items.Add(ml.lub)
+                                ListBox6.Items.Add(ml.r359)
                             End If
                         End If
 
                     ElseIf (mh.CadData(ii, 9) * 2 - 1) = 8 Then
-                        ListBox6.Items.Add(r368)
+                        ListBox6.Items.Add(ml.r368)
                         If mh.CadData(ii, 10) = 7 Then
                             If mh.TutinuriKABEChk = True Then
-                                ListBox6.Items.Add(ur5)
-                                ListBox6.Items.Add(lug)
+                                ListBox6.Items.Add(ml.ur5)
+                                ListBox6.Items.Add(ml.lug)
                             Else
-                                ListBox6.Items.Add(ur5)
-                                ListBox6.Items.Add(r359)
+                                ListBox6.Items.Add(ml.ur5)
+                                ListBox6.Items.Add(ml.r359)
                             End If
                         ElseIf mh.CadData(ii, 10) = 8 Then
                             If mh.TutinuriKABEChk = True Then
-                                ListBox6.Items.Add(lub)
-                                ListBox6.Items.Add(r360)
+                                ListBox6.Items.Add(ml.lub)
+                                ListBox6.Items.Add(ml.r360)
                             Else
-                                ListBox6.Items.Add(lub)
-                                ListBox6.Items.Add(r359)
+                                ListBox6.Items.Add(ml.lub)
+                                ListBox6.Items.Add(ml.r359)
                             End If
                         ElseIf mh.CadData(ii, 10) = 9 Or mh.CadData(ii, 10) = 10 Then
-                            ListBox6.Items.Add(uex)
-                            ListBox6.Items.Add(lub)
+                            ListBox6.Items.Add(ml.uex)
+                            ListBox6.Items.Add(ml.lub)
                         ElseIf mh.CadData(ii, 10) = 11 Then
-                            ListBox6.Items.Add(ur3)
-                            ListBox6.Items.Add(lub)
+                            ListBox6.Items.Add(ml.ur3)
+                            ListBox6.Items.Add(ml.lub)
                         ElseIf mh.CadData(ii, 10) = 12 Or mh.CadData(ii, 10) = 13 Then
                             If mh.TutinuriKABEChk = True Then
-                                ListBox6.Items.Add(ue65)
-                                ListBox6.Items.Add(lub)
-                                ListBox6.Items.Add(lug)
+                                ListBox6.Items.Add(ml.ue65)
+                                ListBox6.Items.Add(ml.lub)
+                                ListBox6.Items.Add(ml.lug)
                             Else
-                                ListBox6.Items.Add(ue65)
-                                ListBox6.Items.Add(lub)
-                                ListBox6.Items.Add(r359)
+                                ListBox6.Items.Add(ml.ue65)
+                                ListBox6.Items.Add(ml.lub)
+                                ListBox6.Items.Add(ml.r359)
                             End If
                         End If
 
                     ElseIf (mh.CadData(ii, 9) * 2 - 1) = 9 Then
-                        ListBox6.Items.Add(ue55)
+                        ListBox6.Items.Add(ml.ue55)
                         If mh.CadData(ii, 10) = 3 Then
-                            ListBox6.Items.Add(ue89)
+                            ListBox6.Items.Add(ml.ue89)
                         ElseIf mh.CadData(ii, 10) = 4 Then
                             ListBox6.Items.Add(ml.ј())
                         ElseIf mh.CadData(ii, 10) = 8 Then
                             If mh.TutinuriKABEChk = True Then
-                                ListBox6.Items.Add(lub)
-                                ListBox6.Items.Add(r360)
+                                ListBox6.Items.Add(ml.lub)
+                                ListBox6.Items.Add(ml.r360)
                             Else
-                                ListBox6.Items.Add(lub)
-                                ListBox6.Items.Add(r359)
+                                ListBox6.Items.Add(ml.lub)
+                                ListBox6.Items.Add(ml.r359)
                             End If
                         ElseIf mh.CadData(ii, 10) = 9 Or mh.CadData(ii, 10) = 10 Then
-                            ListBox6.Items.Add(ueq)
-                            ListBox6.Items.Add(lub)
+                            ListBox6.Items.Add(ml.ueq)
+                            ListBox6.Items.Add(ml.lub)
                         ElseIf mh.CadData(ii, 10) = 11 Then
-                            ListBox6.Items.Add(ur3)
-                            ListBox6.Items.Add(lub)
+                            ListBox6.Items.Add(ml.ur3)
+                            ListBox6.Items.Add(ml.lub)
                         ElseIf mh.CadData(ii, 10) = 12 Or mh.CadData(ii, 10) = 13 Then
                             If mh.TutinuriKABEChk = True Then
-                                ListBox6.Items.Add(uex)
-                                ListBox6.Items.Add(lub)
-                                ListBox6.Items.Add(lug)
+                                ListBox6.Items.Add(ml.uex)
+                                ListBox6.Items.Add(ml.lub)
+                                ListBox6.Items.Add(ml.lug)
                             Else
-                                ListBox6.Items.Add(uex)
-                                ListBox6.Items.Add(lub)
-                                ListBox6.Items.Add(r359)
+                                ListBox6.Items.Add(ml.uex)
+                                ListBox6.Items.Add(ml.lub)
+                                ListBox6.Items.Add(ml.r359)
                             End If
                         ElseIf mh.CadData(ii, 10) = 14 Or mh.CadData(ii, 10) = 15 Then
-                            ListBox6.Items.Add(uex)
-                            ListBox6.Items.Add(lub)
+                            ListBox6.Items.Add(ml.uex)
+                            ListBox6.Items.Add(ml.lub)
                         ElseIf mh.CadData(ii, 10) = 18 Then
-                            ListBox6.Items.Add(ur5)
-                            ListBox6.Items.Add(lub)
+                            ListBox6.Items.Add(ml.ur5)
+                            ListBox6.Items.Add(ml.lub)
                         End If
                     End If
 
@@ -952,7 +957,7 @@ j0c:
                     For jj = 0 To ListBox6.Items.Count - 1
 
                         itemText = Trim(ListBox6.Items(jj).ToString)
-                        If InStr(itemText, uew, CompareMethod.Binary) > 0 Or InStr(itemText, ue_, CompareMethod.Binary) > 0 Then
+                        If InStr(itemText, ml.uew, CompareMethod.Binary) > 0 Or InStr(itemText, ml.ue_, CompareMethod.Binary) > 0 Then
                             GoTo j2
                         End If
                     Next
@@ -962,28 +967,28 @@ j0c:
 j2:
                     goukei = Val(mh.CadData(ii, 9))
 
-                    If InStr(itemText, uey, CompareMethod.Binary) > 0 Then
+                    If InStr(itemText, ml.uey, CompareMethod.Binary) > 0 Then
                         If InStr(itemText, ml.kgr(), CompareMethod.Binary) > 0 Then
                             GoTo j9
-                        ElseIf InStr(itemText, ueu, CompareMethod.Binary) > 0 Then
+                        ElseIf InStr(itemText, ml.ueu, CompareMethod.Binary) > 0 Then
                             sujikai = 1
-                        ElseIf InStr(itemText, ueR, CompareMethod.Binary) > 0 Then
+                        ElseIf InStr(itemText, ml.ueR, CompareMethod.Binary) > 0 Then
                             sujikai = 1.5
-                        ElseIf InStr(itemText, ueh, CompareMethod.Binary) > 0 Then
+                        ElseIf InStr(itemText, ml.ueh, CompareMethod.Binary) > 0 Then
                             sujikai = 2
-                        ElseIf InStr(itemText, ueB, CompareMethod.Binary) > 0 Then
+                        ElseIf InStr(itemText, ml.ueB, CompareMethod.Binary) > 0 Then
                             sujikai = 3
                         End If
-                    ElseIf InStr(itemText, ue_, CompareMethod.Binary) > 0 Then
+                    ElseIf InStr(itemText, ml.ue_, CompareMethod.Binary) > 0 Then
                         If InStr(itemText, ml.kgr(), CompareMethod.Binary) > 0 Then
                             GoTo j9
-                        ElseIf InStr(itemText, ueu, CompareMethod.Binary) > 0 Then
+                        ElseIf InStr(itemText, ml.ueu, CompareMethod.Binary) > 0 Then
                             sujikai = 2
-                        ElseIf InStr(itemText, ueR, CompareMethod.Binary) > 0 Then
+                        ElseIf InStr(itemText, ml.ueR, CompareMethod.Binary) > 0 Then
                             sujikai = 3
-                        ElseIf InStr(itemText, ueh, CompareMethod.Binary) > 0 Then
+                        ElseIf InStr(itemText, ml.ueh, CompareMethod.Binary) > 0 Then
                             sujikai = 4
-                        ElseIf InStr(itemText, ueB, CompareMethod.Binary) > 0 Then
+                        ElseIf InStr(itemText, ml.ueB, CompareMethod.Binary) > 0 Then
                             sujikai = 5
                         End If
                     End If
@@ -1045,7 +1050,7 @@ j2:
                         End If
                         ' Rows for walls outside KabeYoso only fill the odd columns. The even
                         ' columns keep the empty strings set when the tables were cleared.
-                        kabeMei = r363 & Format(Val(mh.CadData(ii, 9)), ue81)
+                        kabeMei = ml.r363 & Format(Val(mh.CadData(ii, 9)), ml.ue81)
 
 
                         mh.KabeTeigen1(mh.KabeTeigen1Count, 5) = kabeMei
@@ -1082,7 +1087,7 @@ j2:
                         Else
                             mh.KabeTeigen2(mh.KabeTeigen2Count, 4) = r373
                         End If
-                        kabeMei = r363 & Format(Val(mh.CadData(ii, 9)), ue81)
+                        kabeMei = ml.r363 & Format(Val(mh.CadData(ii, 9)), ml.ue81)
                         mh.KabeTeigen2(mh.KabeTeigen2Count, 5) = kabeMei
                         mh.KabeTeigen2(mh.KabeTeigen2Count, 6) = mh.SumSyahen / 1000
                         mh.KabeTeigen2(mh.KabeTeigen2Count, 7) = kaidaka / 1000
@@ -1110,14 +1115,14 @@ j7:
 
         ' Chk361 of 0 covers both an empty drawing and a run where no wall qualified.
         If Chk361 = 0 Then
-            MessageBox.Show(qhz1, ue48, _
+            MessageBox.Show(ml.qhz1, ml.ue48, _
                              MessageBoxButtons.OK, _
                              MessageBoxIcon.Information, _
                              MessageBoxDefaultButton.Button1)
         Else
             If sentaku = "NO" Then
                 If hikikaeCnt = 0 Then
-                    MessageBox.Show(Chk361 & qhz2, ue48, _
+                    MessageBox.Show(Chk361 & ml.qhz2, ml.ue48, _
                         MessageBoxButtons.OK, _
                         MessageBoxIcon.Information, _
                         MessageBoxDefaultButton.Button1)
@@ -1125,14 +1130,14 @@ j7:
                     ' In VB, & binds more loosely than -, so Chk361 - hikikaeCnt is worked out
                     ' before concatenation. For example, 5 and 2 show as 3 walls at storey
                     ' height and 2 at their own height.
-                    MessageBox.Show(ue45 & Chk361 - hikikaeCnt & ue46 & hikikaeCnt, ue48, _
+                    MessageBox.Show(ml.ue45 & Chk361 - hikikaeCnt & ml.ue46 & hikikaeCnt, ml.ue48, _
                     MessageBoxButtons.OK, _
                     MessageBoxIcon.Information, _
                     MessageBoxDefaultButton.Button1)
                 End If
             Else
 
-                MessageBox.Show(Chk361 & qhz2, ue48, _
+                MessageBox.Show(Chk361 & ml.qhz2, ml.ue48, _
                     MessageBoxButtons.OK, _
                     MessageBoxIcon.Information, _
                     MessageBoxDefaultButton.Button1)
@@ -1142,14 +1147,14 @@ j7:
         ' This warning reports code 30 walls that were skipped for having no KabeYoso row
         ' number.
         If KabeCnt11 > 0 Then
-            MessageBox.Show(ue47 & KabeCnt11 & ue58, "注意", _
+            MessageBox.Show(ml.ue47 & KabeCnt11 & ml.ue58, "注意", _
                     MessageBoxButtons.OK, _
                     MessageBoxIcon.Warning, _
                     MessageBoxDefaultButton.Button1)
         End If
 
         If mh.KabeTeigen1Count > 0 Or mh.KabeTeigen2Count > 0 Then
-            If MessageBox.Show(qiw2, ue49, _
+            If MessageBox.Show(ml.qiw2, ml.ue49, _
                      MessageBoxButtons.YesNo, _
                      MessageBoxIcon.Question, _
                      MessageBoxDefaultButton.Button1) = _

@@ -6,6 +6,7 @@ Imports ma
 
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
+    Private ikm As Boolean
 
     ''' <summary>
     ''' Runs the pre-print checks in order, and any failed check shows a message and returns. With

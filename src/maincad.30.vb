@@ -7,6 +7,8 @@ Imports Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6
 
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
+    Private Now_X As Single
+    Private Now_Y As Single
 
     ''' <summary>
     ''' Snaps Now_X and Now_Y in place to the nearest point of the division picked by

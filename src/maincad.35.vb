@@ -306,23 +306,23 @@ Partial Public Class maincad
     ''' not save.
     ''' </summary>
     Private Sub Button壁仕メモ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button壁仕メモ.Click
-        If MessageBox.Show(壁仕メモ保存確認一, 画面中央メッセージ, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
+        If MessageBox.Show(ml.壁仕メモ保存確認一, ml.画面中央メッセージ, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
             ' Bounds 0 to 1 give two elements, and only element 1 is filled. Whatever reads the
             ' file must use the same two-element Object array so that the binary layout matches.
             Dim tnomemo(1) As Object
             tchnn = FreeFile()
             ' The old file is deleted first because Binary mode does not truncate. A shorter memo
             ' written over a longer one would otherwise leave old bytes at the end.
-            If Dir(KihonFolder & 壁仕メモ保存名) <> "" Then
-                System.IO.File.Delete(KihonFolder & 壁仕メモ保存名)
+            If Dir(KihonFolder & ml.壁仕メモ保存名) <> "" Then
+                System.IO.File.Delete(KihonFolder & ml.壁仕メモ保存名)
             End If
             tnomemo(1) = Text壁仕メモ.Text
-            FileOpen(tchnn, KihonFolder & 壁仕メモ保存名, OpenMode.Binary, OpenAccess.Write)
+            FileOpen(tchnn, KihonFolder & ml.壁仕メモ保存名, OpenMode.Binary, OpenAccess.Write)
             FilePut(tchnn, tnomemo)
             ' There is no error handling, so if FileOpen or FilePut throws, the file number is not
             ' closed and the success message is not shown.
             FileClose(tchnn)
-            MessageBox.Show(壁仕メモ保存確認二, 格納, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show(ml.壁仕メモ保存確認二, ml.格納, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
 
 
@@ -338,8 +338,8 @@ Partial Public Class maincad
         Dim j As Integer
         For i = 0 To 19
             For j = 0 To 2
-                If InStr(CStr(KabeYoso(i, j)), 禁止文字一) > 0 OrElse InStr(CStr(KabeYoso(i, j)), 禁止文字二) > 0 Then
-                    MessageBox.Show(禁止文字警告, 警告, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                If InStr(CStr(KabeYoso(i, j)), ml.禁止文字一) > 0 OrElse InStr(CStr(KabeYoso(i, j)), ml.禁止文字二) > 0 Then
+                    MessageBox.Show(ml.禁止文字警告, ml.警告, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                     Exit Sub
                 End If
             Next

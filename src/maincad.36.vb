@@ -1,7 +1,9 @@
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
+    Private wallSpecIndex As Integer
 
     Private Sub ApplyWallSpec()
+        Dim wallSpecBuffer(1000, 14) As Object
         Dim sgt As Single
         Dim sgj As Single
         Dim sfb As Single

@@ -22,7 +22,7 @@ Partial Public Class maincad
         ' after End Select.
         Select Case sender.Text
             Case 1
-                If MessageBox.Show(Msg0327, Msg089, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
+                If MessageBox.Show(ml.Msg0327, ml.Msg089, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
                 ' The confirmation is shown before this check, so the user is asked even when
                 ' there are no records.
                 If JusokuCount = 0 Then Exit Sub
@@ -44,7 +44,7 @@ Partial Public Class maincad
                 ' skipped.
                 If n = 0 Then Exit Sub
             Case 2
-                If MessageBox.Show(Msg0328, Msg089, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
+                If MessageBox.Show(ml.Msg0328, ml.Msg089, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
                 If JusokuCount = 0 Then Exit Sub
                 n = 0
                 For i = 0 To JusokuCount
@@ -57,7 +57,7 @@ Partial Public Class maincad
                 Next
                 If n = 0 Then Exit Sub
             Case 3
-                If MessageBox.Show(Msg0329, Msg089, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
+                If MessageBox.Show(ml.Msg0329, ml.Msg089, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
                 If JusokuCount = 0 Then Exit Sub
                 n = 0
                 For i = 0 To JusokuCount
@@ -73,7 +73,7 @@ Partial Public Class maincad
                 LabelＹ座標D.Text = ""
                 Label壁量Ｘ.Text = ""
             Case 4
-                If MessageBox.Show(Msg0330, Msg089, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
+                If MessageBox.Show(ml.Msg0330, ml.Msg089, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
                 If JusokuCount = 0 Then Exit Sub
                 n = 0
                 For i = 0 To JusokuCount
@@ -89,7 +89,7 @@ Partial Public Class maincad
                 LabelＹ座標D.Text = ""
                 Label壁量Ｙ.Text = ""
             Case 5
-                If MessageBox.Show(Msg075, Msg089, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
+                If MessageBox.Show(ml.Msg075, ml.Msg089, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
                 If JusokuCount = 0 Then Exit Sub
                 n = 0
                 ' Only WorkStyle 22 and 21 clear anything. For any other value, no row is touched,
@@ -120,7 +120,7 @@ Partial Public Class maincad
                 Label壁量Ｘ.Text = ""
                 Label壁量Ｙ.Text = ""
             Case 6
-                If MessageBox.Show(Msg076, Msg089, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
+                If MessageBox.Show(ml.Msg076, ml.Msg089, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
                 If JusokuCount = 0 Then Exit Sub
                 n = 0
                 For i = 0 To JusokuCount
@@ -138,7 +138,7 @@ Partial Public Class maincad
                 Label壁量Ｘ.Text = ""
                 Label壁量Ｙ.Text = ""
             Case 7
-                If MessageBox.Show("全階のデータを全て削除しますか？", Msg089, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
+                If MessageBox.Show("全階のデータを全て削除しますか？", ml.Msg089, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
                 If JusokuCount = 0 Then Exit Sub
                 ' Every row on every floor is cleared, so no match flag is needed.
                 For i = 0 To JusokuCount
@@ -168,7 +168,7 @@ Partial Public Class maincad
     Private Sub バルコニーその他床全削除ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles バルコニーその他床全削除ToolStripMenuItem.Click
         Dim i As Integer
         Dim j As Integer
-        If MessageBox.Show(Msg0265, Msg089, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
+        If MessageBox.Show(ml.Msg0265, ml.Msg089, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
         If LineCount = 0 Then Exit Sub
         ' The CadData loop starts at row 1, so row 0 is never cleared. All 16 columns (0 to 15) of
         ' a matching row are zeroed.
@@ -193,7 +193,7 @@ Partial Public Class maincad
     Private Sub 部屋線消去全削除ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 部屋線消去全削除ToolStripMenuItem.Click
         Dim i As Integer
         Dim j As Integer
-        If MessageBox.Show(Msg0266, Msg089, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
+        If MessageBox.Show(ml.Msg0266, ml.Msg089, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
         If LineCount = 0 Then Exit Sub
         For i = 1 To LineCount
             ' Only type code 11 rows on the current floor are cleared.
@@ -213,7 +213,7 @@ Partial Public Class maincad
     Private Sub 耐力壁全削除ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 耐力壁全削除ToolStripMenuItem.Click
         Dim i As Integer
         Dim j As Integer
-        If MessageBox.Show(Msg0107, Msg089, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
+        If MessageBox.Show(ml.Msg0107, ml.Msg089, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
         If LineCount = 0 Then Exit Sub
         For i = 1 To LineCount
             ' Only type code 4 rows on the current floor are cleared.
@@ -233,7 +233,7 @@ Partial Public Class maincad
     Private Sub 準耐力壁全削除ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 準耐力壁全削除ToolStripMenuItem.Click
         Dim i As Integer
         Dim j As Integer
-        If MessageBox.Show(Msg0021, Msg089, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
+        If MessageBox.Show(ml.Msg0021, ml.Msg089, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
         If LineCount = 0 Then Exit Sub
         For i = 1 To LineCount
             ' Only type code 41 rows on the current floor are cleared. Type 4 rows are left in

@@ -15,11 +15,11 @@ Partial Public Class maincad
         Select Case sender.Tag
             Case 100 '設定Click
                 ' No is the default button, so pressing Enter does not overwrite the saved list.
-                Majide = MsgBox(HENKO, MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Question)
+                Majide = MsgBox(ml.HENKO, MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Question)
                 If Majide = MsgBoxResult.No Then
                     Exit Sub
                 End If
-                A = KihonFolder & KANNAME
+                A = KihonFolder & ml.KANNAME
                 '-----------------------------------
                 DR = Dir(A)
                 ' Dir returns an empty string when the file is absent, so deletion happens only
@@ -44,7 +44,7 @@ Partial Public Class maincad
                 ' The list is cleared before GamenRekishi runs, and TITLEKEY plus a blank line are
                 ' appended after it.
                 Call GamenRekishi()  '履歴復元
-                List室名一覧.Items.Add(TITLEKEY)
+                List室名一覧.Items.Add(ml.TITLEKEY)
                 List室名一覧.Items.Add("")
         End Select
         ファイルToolStripMenuItem.Enabled = True
@@ -131,7 +131,7 @@ TUTIKABS:
                 ' This prompt comes after the rate lists above have already been rebuilt.
                 ' Answering No exits with the menu still checked and TutiKABEBairituChk unchanged.
                 ' Yes is the default button here.
-                Majide = MsgBox(HENKOROOT, MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton1 + MsgBoxStyle.Question)
+                Majide = MsgBox(ml.HENKOROOT, MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton1 + MsgBoxStyle.Question)
                 If Majide = vbNo Then
                     Exit Sub
                 End If
@@ -205,7 +205,7 @@ TUTIKASKIP:
         Else
             ' Turning the option on asks first. No leaves the flag, the menu and the lists
             ' unchanged.
-            Majide = MsgBox(HENKO_KABE, MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton1 + MsgBoxStyle.Question)
+            Majide = MsgBox(ml.HENKO_KABE, MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton1 + MsgBoxStyle.Question)
             If Majide = vbNo Then
                 Exit Sub
             End If
@@ -229,11 +229,11 @@ TUTIKASKIP:
         If 壁倍率05を土塗壁ToolStripMenuItem.Checked = True Then
             TutinuriKABEChk = False
             壁倍率05を土塗壁ToolStripMenuItem.Checked = False
-            Call MsgBox(TutinuriMsg, MsgBoxStyle.OkOnly + MsgBoxStyle.Information, TITLE)
+            Call MsgBox(ml.TutinuriMsg, MsgBoxStyle.OkOnly + MsgBoxStyle.Information, ml.TITLE)
         Else
             TutinuriKABEChk = True
             壁倍率05を土塗壁ToolStripMenuItem.Checked = True
-            Call MsgBox(TutinuriMsg2, MsgBoxStyle.OkOnly + MsgBoxStyle.Information, TITLE)
+            Call MsgBox(ml.TutinuriMsg2, MsgBoxStyle.OkOnly + MsgBoxStyle.Information, ml.TITLE)
         End If
     End Sub
     '------------------------------------------------------------------------------------------------------------

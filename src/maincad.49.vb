@@ -135,13 +135,13 @@ Partial Public Class maincad
         ' refuse. Any other Kaidate skips the check and opens the window.
         If Kaidate = 0 Then
             If KabeTeigen1Count = 0 Then
-                MessageBox.Show(kp23, kp24, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.kp23, ml.kp24, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
 
                 Exit Sub
             End If
         ElseIf Kaidate = 1 Then
             If KabeTeigen1Count = 0 And KabeTeigen2Count = 0 Then
-                MessageBox.Show(kp23, kp24, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.kp23, ml.kp24, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                 Exit Sub
             End If
         End If
@@ -387,10 +387,10 @@ Partial Public Class maincad
                 小屋裏面積含床面積ToolStripMenuItem.Checked = False
                 ' Shows the floor area of the current storey with or without the attic area,
                 ' formatted with kfa. This happens only in work mode 0.
-                Label壁量Ｘ.Text = Format(重床面積(Kaisu), kfa)
+                Label壁量Ｘ.Text = Format(重床面積(Kaisu), ml.kfa)
             Else
                 小屋裏面積含床面積ToolStripMenuItem.Checked = True
-                Label壁量Ｘ.Text = Format(SumYukaMenseki(Kaisu), kfa)
+                Label壁量Ｘ.Text = Format(SumYukaMenseki(Kaisu), ml.kfa)
             End If
         End If
 
@@ -482,13 +482,13 @@ Partial Public Class maincad
         ' The font is 250 at a scaleFactor of 0.04 or less and shrinks in inverse proportion above
         ' it. For example, 0.08 gives Fix(250*0.04/0.08)=125.
         If scaleFactor > 0.04 Then fontH = Fix(fontH * 0.04 / scaleFactor)
-        mojifonto = New System.Drawing.Font(kty, fontH, FontStyle.Regular)
+        mojifonto = New System.Drawing.Font(ml.kty, fontH, FontStyle.Regular)
         sf = New StringFormat
         ' Flips Y for the labels, so every label Y below is negated. The same flip further down
         ' restores the transform, and the two calls must stay paired or later drawing on iny comes
         ' out mirrored.
         iny.ScaleTransform(1.0!, -1.0!)
-        moji = ozs
+        moji = ml.ozs
         s = iny.MeasureString(moji, mojifonto, 4000, sf)
         ' The label's right edge ends 80 units left of X1. For example, X1=1000 and a width of
         ' 312.4 give X=1000-80-312=608.
@@ -497,19 +497,19 @@ Partial Public Class maincad
         ' sits 80 units outside the Y1 edge.
         OzTextY = -Int(MaxWidthY1(Kaisu)) + 80
         iny.DrawString(moji, mojifonto, Brushes.Red, OzTextX, OzTextY)
-        moji = ozt
+        moji = ml.ozt
         s = iny.MeasureString(moji, mojifonto, 4000, sf)
         OzTextX = Int(MaxWidthX1(Kaisu)) - 80 - Math.Round(s.Width, 0)
         ' Subtracting the text height puts the whole label beyond the Y2 edge, spanning world
         ' Y2+80 to Y2+80+height.
         OzTextY = -Int(MaxWidthY2(Kaisu)) - 80 - Math.Round(s.Height, 0)
         iny.DrawString(moji, mojifonto, Brushes.Red, OzTextX, OzTextY)
-        moji = ozu
+        moji = ml.ozu
         s = iny.MeasureString(moji, mojifonto, 4000, sf)
         OzTextX = Int(MaxWidthX2(Kaisu)) + 80
         OzTextY = -Int(MaxWidthY2(Kaisu)) - 80 - Math.Round(s.Height, 0)
         iny.DrawString(moji, mojifonto, Brushes.Red, OzTextX, OzTextY)
-        moji = ozv
+        moji = ml.ozv
         s = iny.MeasureString(moji, mojifonto, 4000, sf)
         OzTextX = Int(MaxWidthX2(Kaisu)) + 80
         OzTextY = -Int(MaxWidthY1(Kaisu)) + 80
@@ -559,7 +559,7 @@ Partial Public Class maincad
         Else
             建物外周３ｍ線表示ToolStripMenuItem.Checked = True
             ' The message appears only when the lines are turned on.
-            MessageBox.Show(ozr, kp24, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.ozr, ml.kp24, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
         End If
         Call GamenSaihyoji()
 

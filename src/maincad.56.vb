@@ -1,6 +1,7 @@
 Option Explicit On
 Partial Public Class maincad
     Inherits Form
+    Private inq As Boolean
 
     ''' <summary>
     ''' Snaps the click point (imq, imr) to the nearest endpoint found within Gosa on each axis,

@@ -3,9 +3,34 @@ Imports System.Runtime.InteropServices
 
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
+    Private ロックNUM As String
+    Private ロックNUM2 As String
+    Private KanriPC(0) As String
+    Private SAISHINGENKAI As Integer
+    Private TOKUTEIBAI2 As Integer
+    Private DUMPVER1 As Object
+    Private KIHONMAGVIEW As Integer
+    Private M21FONT As Object
+    Private REPPO1FONT As Object
+    Private VERSIONV7 As Object
+    Private VERSIONV7KAI As Object
+    Private 樹種スパムウッド As Object
+    Private 樹種ビバ As Object
 
 
     Private Sub maincad_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim DropFileName As String
+        Dim ドロップフラグ As Boolean
+        Dim 起動日時name As Date
+        Dim HenkoAriChk As Boolean
+        Dim boolream As Boolean
+        Dim Auto_Save_Error_Chk As Boolean
+        Dim DropFolderName As String
+        Dim Saisyo1Flag As Boolean
+        Dim SaisyoScaleFlag As Boolean
+        Dim ShigutiFrontVer As String
+        Dim Siyousyo As String
+        Dim 起動時刻name As Date
 
         Dim File_NAME As String = ""
         Dim YomikomiName As String = ""
@@ -40,7 +65,7 @@ Partial Public Class maincad
         HyojiGamenW = WorkingArea.Width
 
         ' Names appended to KihonFolder later are joined with no separator in between.
-        KihonFolder = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\" & TATEMONO
+        KihonFolder = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\" & ml.TATEMONO
         If System.IO.Directory.Exists(KihonFolder) = True Then
         Else
             System.IO.Directory.CreateDirectory(KihonFolder)
@@ -54,19 +79,19 @@ Partial Public Class maincad
             set_kankyou()
         End If
 
-        If Dir(KihonFolder & KABEKANKYO, FileAttribute.Normal) = "" Then
+        If Dir(KihonFolder & ml.KABEKANKYO, FileAttribute.Normal) = "" Then
             set_kabekankyouPRO()
         Else
             set_kabekankyou()
         End If
 
-        If KankyoSettei(95) = FOZONMOJI Then
+        If KankyoSettei(95) = ml.FOZONMOJI Then
             FozonHenkoChk = True
         Else
             FozonHenkoChk = False
         End If
 
-        If KankyoSettei(96) = FOZONMOJI2 Then
+        If KankyoSettei(96) = ml.FOZONMOJI2 Then
             FozonHenkoChk2 = False
         Else
             FozonHenkoChk2 = True
@@ -76,62 +101,62 @@ Partial Public Class maincad
         ' rewritten to match.
         If FozonHenkoChk2 Then
             FozonHenkoChk = False
-            KankyoSettei(95) = FOZONMOJI2
+            KankyoSettei(95) = ml.FOZONMOJI2
         End If
 
         ' When a process named NETWORKROCK is running, the unconditional delete below is skipped
         ' and the lock is removed only by the age test.
         Dim getProcess As Diagnostics.Process
         For Each getProcess In Diagnostics.Process.GetProcesses()
-            If getProcess.ProcessName = NETWORKROCK Then
+            If getProcess.ProcessName = ml.NETWORKROCK Then
                 GoTo NETROCK
             End If
         Next
 
         ' When no such process is running, the lock is treated as leftover and deleted whatever
         ' its age.
-        If Dir(YOMIKOMIDRIVE & NETWORKLOCK, FileAttribute.Normal) <> "" Then
+        If Dir(ml.YOMIKOMIDRIVE & ml.NETWORKLOCK, FileAttribute.Normal) <> "" Then
             If FozonHenkoChk2 Then
-                System.IO.File.Delete(YOMIKOMIDRIVE & NETWORKLOCK)
+                System.IO.File.Delete(ml.YOMIKOMIDRIVE & ml.NETWORKLOCK)
             Else
-                Kill(YOMIKOMIDRIVE & NETWORKLOCK)
+                Kill(ml.YOMIKOMIDRIVE & ml.NETWORKLOCK)
             End If
         End If
 
 NETROCK:
-        If Dir(YOMIKOMIDRIVE & NETWORKLOCK, FileAttribute.Normal) <> "" Then
-            DateTime = System.IO.File.GetCreationTime(YOMIKOMIDRIVE & NETWORKLOCK)
+        If Dir(ml.YOMIKOMIDRIVE & ml.NETWORKLOCK, FileAttribute.Normal) <> "" Then
+            DateTime = System.IO.File.GetCreationTime(ml.YOMIKOMIDRIVE & ml.NETWORKLOCK)
             If FozonHenkoChk2 Then
                 ' Age is taken against Datechk, not the current clock. Math.Abs makes a creation
                 ' time in the future count the same as one in the past.
                 If Math.Abs(DateDiff("day", Datechk, DateTime)) >= 1 Then
-                    System.IO.File.Delete(YOMIKOMIDRIVE & NETWORKLOCK)
+                    System.IO.File.Delete(ml.YOMIKOMIDRIVE & ml.NETWORKLOCK)
                 End If
             Else
                 If Math.Abs(DateDiff("day", Datechk, DateTime)) >= 1 Then
-                    Kill(YOMIKOMIDRIVE & NETWORKLOCK)
+                    Kill(ml.YOMIKOMIDRIVE & ml.NETWORKLOCK)
                 End If
             End If
         End If
 
-        If Dir(YOMIKOMIDRIVE & FILESAVELOCK, FileAttribute.Normal) <> "" Then
-            DateTime = System.IO.File.GetCreationTime(YOMIKOMIDRIVE & FILESAVELOCK)
+        If Dir(ml.YOMIKOMIDRIVE & ml.FILESAVELOCK, FileAttribute.Normal) <> "" Then
+            DateTime = System.IO.File.GetCreationTime(ml.YOMIKOMIDRIVE & ml.FILESAVELOCK)
             If FozonHenkoChk2 Then
                 If Math.Abs(DateDiff("day", Datechk, DateTime)) >= 1 Then
-                    System.IO.File.Delete(YOMIKOMIDRIVE & FILESAVELOCK)
+                    System.IO.File.Delete(ml.YOMIKOMIDRIVE & ml.FILESAVELOCK)
                 End If
             Else
                 If Math.Abs(DateDiff("day", Datechk, DateTime)) >= 1 Then
-                    Kill(YOMIKOMIDRIVE & FILESAVELOCK)
+                    Kill(ml.YOMIKOMIDRIVE & ml.FILESAVELOCK)
                 End If
             End If
         End If
 
         ' The cleanup above may already have removed the file, in which case both counters restart
         ' at 1. Otherwise each is read from its own line and raised by one.
-        If Dir(YOMIKOMIDRIVE & NETWORKLOCK, FileAttribute.Normal) <> "" Then
+        If Dir(ml.YOMIKOMIDRIVE & ml.NETWORKLOCK, FileAttribute.Normal) <> "" Then
             FF = FreeFile()
-            FileOpen(FF, YOMIKOMIDRIVE & NETWORKLOCK, OpenMode.Input)
+            FileOpen(FF, ml.YOMIKOMIDRIVE & ml.NETWORKLOCK, OpenMode.Input)
             ロックNUM = LineInput(FF)
             ロックNUM2 = LineInput(FF)
             FileClose(FF)
@@ -142,13 +167,13 @@ NETROCK:
             ロックNUM2 = 1
         End If
 
-        If Dir(YOMIKOMIDRIVE & NETWORKLOCK, FileAttribute.Normal) <> "" Then
-            System.IO.File.Delete(YOMIKOMIDRIVE & NETWORKLOCK)
+        If Dir(ml.YOMIKOMIDRIVE & ml.NETWORKLOCK, FileAttribute.Normal) <> "" Then
+            System.IO.File.Delete(ml.YOMIKOMIDRIVE & ml.NETWORKLOCK)
         End If
         ' Written as two lines in the same order they are read back above, so keep both sides in
         ' step when changing the format.
         FF = FreeFile()
-        FileOpen(FF, YOMIKOMIDRIVE & NETWORKLOCK, OpenMode.Output)
+        FileOpen(FF, ml.YOMIKOMIDRIVE & ml.NETWORKLOCK, OpenMode.Output)
         PrintLine(FF, ロックNUM)
         PrintLine(FF, ロックNUM2)
         FileClose(FF)
@@ -478,7 +503,7 @@ NETROCK:
         If System.IO.Directory.Exists(DATADRIVE) = True Then
         Else
             If DATADRIVE <> "" Then
-                MessageBox.Show(MISSINGDIR, WAIT, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                MessageBox.Show(ml.MISSINGDIR, ml.WAIT, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
             DATADRIVE = KihonFolder
         End If
@@ -521,17 +546,17 @@ NETROCK:
 
         If i = 1 Then
             If FozonHenkoChk2 Then
-                If Dir(KihonFolder & M21ENGMOJI, FileAttribute.Normal) <> "" Then
-                    System.IO.File.Delete(KihonFolder & M21ENGMOJI)
+                If Dir(KihonFolder & ml.M21ENGMOJI, FileAttribute.Normal) <> "" Then
+                    System.IO.File.Delete(KihonFolder & ml.M21ENGMOJI)
                 End If
             Else
                 ' Kill raises when the file is missing, and On Error Resume Next passes over it.
-                Kill(KihonFolder & M21ENGMOJI)
+                Kill(KihonFolder & ml.M21ENGMOJI)
             End If
 
             Dim n As Integer
             FF = FreeFile()
-            FileOpen(FF, KihonFolder & M21ENGMOJI, OpenMode.Output)
+            FileOpen(FF, KihonFolder & ml.M21ENGMOJI, OpenMode.Output)
             ' Writing starts at index 1, so item 0 is not saved.
             For n = 1 To List室名一覧.Items.Count - 1
                 PrintLine(FF, List室名一覧.Items(n).ToString)
@@ -540,49 +565,49 @@ NETROCK:
         End If
 
         ' Added after the save, so these two entries never reach the file.
-        List室名一覧.Items.Add(SAIKOSITUMEI)
+        List室名一覧.Items.Add(ml.SAIKOSITUMEI)
         List室名一覧.Items.Add("")
 
         For i = 1 To 13
 
             If i = 1 Then
-                File_NAME = EXCHANGENAME1
+                File_NAME = ml.EXCHANGENAME1
             End If
             If i = 2 Then
-                File_NAME = EXCHANGENAME2
+                File_NAME = ml.EXCHANGENAME2
             End If
             If i = 3 Then
-                File_NAME = M21ExchangeName
+                File_NAME = ml.M21ExchangeName
             End If
             If i = 4 Then
-                File_NAME = REPPOExchangeName
+                File_NAME = ml.REPPOExchangeName
             End If
             If i = 5 Then
-                File_NAME = REPPOExchangeName2
+                File_NAME = ml.REPPOExchangeName2
             End If
             If i = 6 Then
-                File_NAME = REPPOExchangeName3
+                File_NAME = ml.REPPOExchangeName3
             End If
             If i = 7 Then
-                File_NAME = REPPOExchangeName4
+                File_NAME = ml.REPPOExchangeName4
             End If
             If i = 8 Then
-                File_NAME = REPPOExchangeName5
+                File_NAME = ml.REPPOExchangeName5
             End If
             If i = 9 Then
-                File_NAME = REPPOExchangeName6
+                File_NAME = ml.REPPOExchangeName6
             End If
             If i = 10 Then
-                File_NAME = REPPOExchangeName7
+                File_NAME = ml.REPPOExchangeName7
             End If
             If i = 11 Then
-                File_NAME = REPPOExchangeName8
+                File_NAME = ml.REPPOExchangeName8
             End If
             If i = 12 Then
-                File_NAME = REPPOExchangeName9
+                File_NAME = ml.REPPOExchangeName9
             End If
             If i = 13 Then
-                File_NAME = REPPOExchangeName10
+                File_NAME = ml.REPPOExchangeName10
             End If
 
             ' While the numeric value of slot 9 is below 10, every template present in the startup
@@ -599,9 +624,9 @@ NETROCK:
             End If
         Next
 
-        KankyoSettei(9) = REPPOKOMEA
+        KankyoSettei(9) = ml.REPPOKOMEA
 
-        File_NAME = KihonFolder & M21ExchangeName
+        File_NAME = KihonFolder & ml.M21ExchangeName
         If Dir(File_NAME, FileAttribute.Normal) <> "" Then
             FF = FreeFile()
             FileOpen(FF, File_NAME, OpenMode.Binary, OpenAccess.Read)
@@ -610,7 +635,7 @@ NETROCK:
 
             ' Only element 1 of the 951-element record is used; without the file the button keeps
             ' its existing text.
-            Button早見表呼出.Text = SCREENHELPBUTTON1 & careq(1) & SCREENHELPBUTTON2
+            Button早見表呼出.Text = ml.SCREENHELPBUTTON1 & careq(1) & ml.SCREENHELPBUTTON2
 
         End If
 
@@ -664,7 +689,7 @@ NETROCK:
         ' The ini notice appears only when autosave is on and the ini file exists. Otherwise the
         ' menu item stays as designed.
         If JidoHozonChk Then
-            File_NAME = KihonFolder & INIFILE
+            File_NAME = KihonFolder & ml.INIFILE
 
             If Dir(File_NAME, FileAttribute.Normal) = "" Then
                 GoTo BREAKLINE
@@ -672,7 +697,7 @@ NETROCK:
 
             AUTO開くToolStripMenuItem.Visible = True
 
-            MessageBox.Show(ini_oomessage, TESTVER, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show(ml.ini_oomessage, ml.TESTVER, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
         End If
 BREAKLINE:
@@ -703,7 +728,7 @@ BREAKLINE:
 
                 If (CBThook <> 0) Then
 
-                    Select Case MessageBox.Show(ZAIKEI_MESSAGE2 & (3 - oyaku) & ZAIKEI_MESSAGE3, ZAIKEI_MESSAGE3_1, _
+                    Select Case MessageBox.Show(ml.ZAIKEI_MESSAGE2 & (3 - oyaku) & ml.ZAIKEI_MESSAGE3, ml.ZAIKEI_MESSAGE3_1, _
                            MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question, _
                            MessageBoxDefaultButton.Button1)
 
@@ -734,8 +759,8 @@ BREAKLINE:
 
             If (CBThook <> 0) Then
 
-                Select Case MessageBox.Show(ZAIKEI_MESSAGE5 & (3 - oyaku) & ZAIKEI_MESSAGE3, _
-                       WAIT, MessageBoxButtons.OKCancel, _
+                Select Case MessageBox.Show(ml.ZAIKEI_MESSAGE5 & (3 - oyaku) & ml.ZAIKEI_MESSAGE3, _
+                       ml.WAIT, MessageBoxButtons.OKCancel, _
                        MessageBoxIcon.Exclamation, _
                        MessageBoxDefaultButton.Button1)
 
@@ -760,8 +785,8 @@ BREAKLINE:
 
             If (CBThook <> 0) Then
 
-                Select Case MessageBox.Show(ZAIKEI_MESSAGE18 & (3 - oyaku) & ZAIKEI_MESSAGE19, _
-                       WAIT, MessageBoxButtons.OKCancel, _
+                Select Case MessageBox.Show(ml.ZAIKEI_MESSAGE18 & (3 - oyaku) & ml.ZAIKEI_MESSAGE19, _
+                       ml.WAIT, MessageBoxButtons.OKCancel, _
                        MessageBoxIcon.Exclamation, _
                        MessageBoxDefaultButton.Button1)
 
@@ -786,8 +811,8 @@ BREAKLINE:
 
             If (CBThook <> 0) Then
 
-                Select Case MessageBox.Show(ZAIKEI_MESSAGE8 & (3 - oyaku) & ZAIKEI_MESSAGE9, _
-                       TESTVER, MessageBoxButtons.OKCancel, _
+                Select Case MessageBox.Show(ml.ZAIKEI_MESSAGE8 & (3 - oyaku) & ml.ZAIKEI_MESSAGE9, _
+                       ml.TESTVER, MessageBoxButtons.OKCancel, _
                        MessageBoxIcon.Information, _
                        MessageBoxDefaultButton.Button1)
 
@@ -812,8 +837,8 @@ BREAKLINE:
 
             If (CBThook <> 0) Then
 
-                Select Case MessageBox.Show(ZAIKEI_MESSAGE20 & (3 - oyaku) & ZAIKEI_MESSAGE9, _
-                       TESTVER, MessageBoxButtons.OKCancel, _
+                Select Case MessageBox.Show(ml.ZAIKEI_MESSAGE20 & (3 - oyaku) & ml.ZAIKEI_MESSAGE9, _
+                       ml.TESTVER, MessageBoxButtons.OKCancel, _
                        MessageBoxIcon.Information, _
                        MessageBoxDefaultButton.Button1)
 
@@ -838,8 +863,8 @@ BREAKLINE:
 
             If (CBThook <> 0) Then
 
-                Select Case MessageBox.Show(ZAIKEI_MESSAGE22 & (3 - oyaku) & ZAIKEI_MESSAGE23, _
-                       TESTVER, MessageBoxButtons.OKCancel, _
+                Select Case MessageBox.Show(ml.ZAIKEI_MESSAGE22 & (3 - oyaku) & ml.ZAIKEI_MESSAGE23, _
+                       ml.TESTVER, MessageBoxButtons.OKCancel, _
                        MessageBoxIcon.Information, _
                        MessageBoxDefaultButton.Button1)
 
@@ -864,8 +889,8 @@ BREAKLINE:
 
             If (CBThook <> 0) Then
 
-                Select Case MessageBox.Show(ZAIKEI_MESSAGE24 & (3 - oyaku) & ZAIKEI_MESSAGE25, _
-                       TESTVER, MessageBoxButtons.OKCancel, _
+                Select Case MessageBox.Show(ml.ZAIKEI_MESSAGE24 & (3 - oyaku) & ml.ZAIKEI_MESSAGE25, _
+                       ml.TESTVER, MessageBoxButtons.OKCancel, _
                        MessageBoxIcon.Information, _
                        MessageBoxDefaultButton.Button1)
 
@@ -890,8 +915,8 @@ BREAKLINE:
 
             If (CBThook <> 0) Then
 
-                Select Case MessageBox.Show(ZAIKEI_MESSAGE10 & (3 - oyaku) & ZAIKEI_MESSAGE11, _
-                       TESTVER, MessageBoxButtons.OKCancel, _
+                Select Case MessageBox.Show(ml.ZAIKEI_MESSAGE10 & (3 - oyaku) & ml.ZAIKEI_MESSAGE11, _
+                       ml.TESTVER, MessageBoxButtons.OKCancel, _
                        MessageBoxIcon.Information, _
                        MessageBoxDefaultButton.Button1)
 
@@ -916,8 +941,8 @@ BREAKLINE:
 
             If (CBThook <> 0) Then
 
-                Select Case MessageBox.Show(ZAIKEI_MESSAGE12 & (3 - oyaku) & ZAIKEI_MESSAGE13, _
-                       TESTVER, MessageBoxButtons.OKCancel, _
+                Select Case MessageBox.Show(ml.ZAIKEI_MESSAGE12 & (3 - oyaku) & ml.ZAIKEI_MESSAGE13, _
+                       ml.TESTVER, MessageBoxButtons.OKCancel, _
                        MessageBoxIcon.Information, _
                        MessageBoxDefaultButton.Button1)
 
@@ -971,8 +996,8 @@ BREAKLINE:
                 ' separators reach NOTMULTY.
                 For i = 1 To 11
 
-                    If InStr(YomikomiName, ninki, CompareMethod.Binary) > 0 Then
-                        k = InStr(YomikomiName, ninki, CompareMethod.Binary)
+                    If InStr(YomikomiName, ml.ninki, CompareMethod.Binary) > 0 Then
+                        k = InStr(YomikomiName, ml.ninki, CompareMethod.Binary)
                         YomikomiName = Mid(YomikomiName, k + 1)
                     Else
                         GoTo NOTMULTY
@@ -980,7 +1005,7 @@ BREAKLINE:
 
                 Next
 
-                MessageBox.Show(SEB_MSG88, WAIT, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                MessageBox.Show(ml.SEB_MSG88, ml.WAIT, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
                 GoTo DONE
 
@@ -989,7 +1014,7 @@ NOTMULTY:
                 ' Hidden attribute also finds the hidden file written below.
                 YomikomiFileName = Microsoft.VisualBasic.Left(DropFileName, Len(DropFileName) - 4)
 
-                YomikomiFileName = YomikomiFileName & DUMPVER2
+                YomikomiFileName = YomikomiFileName & ml.DUMPVER2
 
                 YomikomiName = Dir(YomikomiFileName, FileAttribute.Hidden)
 
@@ -1029,11 +1054,11 @@ NOTMULTY:
                     If Hostname = KanriPC(0) Then
 
 
-                        If MessageBox.Show(SEB_MSG95, PCINFO, _
+                        If MessageBox.Show(ml.SEB_MSG95, ml.PCINFO, _
                                   MessageBoxButtons.YesNo, MessageBoxIcon.Question, _
                                   MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
 
-                            If MessageBox.Show(SEB_MSG96, PCINFO, _
+                            If MessageBox.Show(ml.SEB_MSG96, ml.PCINFO, _
                                MessageBoxButtons.YesNo, MessageBoxIcon.Question, _
                                MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
 
@@ -1055,8 +1080,8 @@ NOTMULTY:
 
                     ElseIf Hostname <> KanriPC(0) Then
 
-                        Select Case MessageBox.Show(SEB_MSG89 & KanriPC(0) & SEB_MSG90, _
-                        TESTVER, _
+                        Select Case MessageBox.Show(ml.SEB_MSG89 & KanriPC(0) & ml.SEB_MSG90, _
+                        ml.TESTVER, _
                         MessageBoxButtons.YesNo, _
                         MessageBoxIcon.Question, _
                         MessageBoxDefaultButton.Button1)
@@ -1098,10 +1123,10 @@ TAIKENBAN:
             RirekiName = DropFileName
 
             For i = 0 To 10
-                If InStr(buf2, ninki, CompareMethod.Binary) > 0 Then
+                If InStr(buf2, ml.ninki, CompareMethod.Binary) > 0 Then
 
-                    DATADRIVE = DATADRIVE & Microsoft.VisualBasic.Left(buf2, InStr(buf2, ninki, CompareMethod.Binary))
-                    buf2 = Mid(buf2, InStr(buf2, ninki, CompareMethod.Binary) + 1)
+                    DATADRIVE = DATADRIVE & Microsoft.VisualBasic.Left(buf2, InStr(buf2, ml.ninki, CompareMethod.Binary))
+                    buf2 = Mid(buf2, InStr(buf2, ml.ninki, CompareMethod.Binary) + 1)
 
                 Else
                     Exit For
@@ -1115,22 +1140,22 @@ TAIKENBAN:
             ' The notice and the raised save flags apply to every file, except when 体験版Chk is True
             ' and FileName is one of the listed names.
             If 体験版Chk = True And _
-        (FileName = ishiki1_1 Or _
-        FileName = ishiki1_2 Or _
-        FileName = SUPERBUNPU Or _
-        FileName = ishiki2_1 Or _
-        FileName = ishiki2_2 Or _
-        FileName = ishiki2_3 Or _
-        FileName = ishiki2_4 Or _
-        FileName = ishiki3_1 Or _
-        FileName = ishiki3_2 Or _
-        FileName = ishiki3_3 Or _
-        FileName = ishiki3_4 Or _
-        FileName = ishiki4_1 Or _
-        FileName = ishiki4_2) Then
+        (FileName = ml.ishiki1_1 Or _
+        FileName = ml.ishiki1_2 Or _
+        FileName = ml.SUPERBUNPU Or _
+        FileName = ml.ishiki2_1 Or _
+        FileName = ml.ishiki2_2 Or _
+        FileName = ml.ishiki2_3 Or _
+        FileName = ml.ishiki2_4 Or _
+        FileName = ml.ishiki3_1 Or _
+        FileName = ml.ishiki3_2 Or _
+        FileName = ml.ishiki3_3 Or _
+        FileName = ml.ishiki3_4 Or _
+        FileName = ml.ishiki4_1 Or _
+        FileName = ml.ishiki4_2) Then
             Else
 
-                MessageBox.Show(FILEKAKUCHK, TESTVER, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.FILEKAKUCHK, ml.TESTVER, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                 HozonCHK = True
                 stuvwxy = True
                 stuuwxy = True
@@ -1144,9 +1169,9 @@ TAIKENBAN:
             Call 壁検定図面ファイル名作成()
 
             If FormNameChk = False Then
-                Me.Text = ishiki0 & Komoku(0)
+                Me.Text = ml.ishiki0 & Komoku(0)
             Else
-                Me.Text = ishiki0 & FileName
+                Me.Text = ml.ishiki0 & FileName
             End If
         End If
 ' Reached after a file opens, when the user declines, or with no file at all.
@@ -1187,20 +1212,20 @@ DONE:
         TopMost = False
 
         ' Notices pm44 to pm47 appear only when the answer is not Yes; pm48 always does.
-        If MessageBox.Show(pm43, PCINFO, _
+        If MessageBox.Show(ml.pm43, ml.PCINFO, _
             MessageBoxButtons.YesNo, MessageBoxIcon.Question, _
             MessageBoxDefaultButton.Button1) <> Windows.Forms.DialogResult.Yes Then
-            MessageBox.Show(pm44, TESTVER, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
-            MessageBox.Show(pm45, TESTVER, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
-            MessageBox.Show(pm46, TESTVER, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
-            MessageBox.Show(pm47, TESTVER, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.pm44, ml.TESTVER, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.pm45, ml.TESTVER, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.pm46, ml.TESTVER, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.pm47, ml.TESTVER, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
         End If
-        MessageBox.Show(pm48, TESTVER, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+        MessageBox.Show(ml.pm48, ml.TESTVER, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
 
-        表示座標範囲線表示ToolStripMenuItem.ToolTipText = pm49
-        建物外周３ｍ線表示ToolStripMenuItem.ToolTipText = pm50
+        表示座標範囲線表示ToolStripMenuItem.ToolTipText = ml.pm49
+        建物外周３ｍ線表示ToolStripMenuItem.ToolTipText = ml.pm50
 
-        File_NAME = KihonFolder & REPPOExchangeName
+        File_NAME = KihonFolder & ml.REPPOExchangeName
         If Dir(File_NAME, FileAttribute.Normal) <> "" Then
             FF = FreeFile()
             FileOpen(FF, File_NAME, OpenMode.Binary, OpenAccess.Read)
@@ -1234,18 +1259,18 @@ DONE:
             Combo柱負担樹種.Items.Add("")
 
         Else
-            MessageBox.Show(pm84, TESTVER, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.pm84, ml.TESTVER, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
 
         End If
 
         ' The font scan runs until both fonts have once been found. KankyoSettei(8) then holds
         ' FOZONMOJI and later launches skip it.
-        If KankyoSettei(8) <> FOZONMOJI Then
+        If KankyoSettei(8) <> ml.FOZONMOJI Then
             ListBox1.Items.Clear()
             For Each oneFont In System.Drawing.FontFamily.Families
 
                 Dim varFont As Object = oneFont.Name
-                If Microsoft.VisualBasic.Left(varFont, 1) = MARUMOJI1 Or Microsoft.VisualBasic.Left(varFont, 1) = MARUMOJI2 Or Microsoft.VisualBasic.Left(varFont, 1) = MARUMOJI3 Or Microsoft.VisualBasic.Left(varFont, 1) = MARUMOJI4 Then
+                If Microsoft.VisualBasic.Left(varFont, 1) = ml.MARUMOJI1 Or Microsoft.VisualBasic.Left(varFont, 1) = ml.MARUMOJI2 Or Microsoft.VisualBasic.Left(varFont, 1) = ml.MARUMOJI3 Or Microsoft.VisualBasic.Left(varFont, 1) = ml.MARUMOJI4 Then
                     GoTo LINEEND
                 End If
 
@@ -1270,7 +1295,7 @@ LINEEND:
                     k = 1
                     If j = 1 Then
 
-                        KankyoSettei(8) = FOZONMOJI
+                        KankyoSettei(8) = ml.FOZONMOJI
 
                         GoTo FONTFREEEND
                     End If
@@ -1281,7 +1306,7 @@ LINEEND:
                     j = 1
                     If k = 1 Then
 
-                        KankyoSettei(8) = FOZONMOJI
+                        KankyoSettei(8) = ml.FOZONMOJI
 
                         GoTo FONTFREEEND
                     End If
@@ -1292,13 +1317,13 @@ LINEEND:
 
             If k = 0 Then
 
-                MessageBox.Show(ZAIKEI_MESSAGE16, WAIT, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.ZAIKEI_MESSAGE16, ml.WAIT, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
 
             End If
 
             If j = 0 Then
 
-                MessageBox.Show(ZAIKEI_MESSAGE17, WAIT, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.ZAIKEI_MESSAGE17, ml.WAIT, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
 
             End If
 

@@ -69,7 +69,7 @@ Partial Public Class maincad
         Exit Sub
 MyERR:
         FileClose(KiFile)
-        MessageBox.Show(t.問123, mg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        MessageBox.Show(t.問123, ml.mg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         System.IO.File.Delete(FN)
         Kekka_ssk_Setu()
         ' Drops any names added before the read failed. An error raised during this recovery goes
@@ -101,7 +101,7 @@ MyERR:
         Exit Sub
 MyERR:
         FileClose(KiFile)
-        MessageBox.Show(t.問123, mg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        MessageBox.Show(t.問123, ml.mg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         System.IO.File.Delete(FN)
         Kekka_ssk_Setu()
         Text部屋名編集.Clear()
@@ -143,7 +143,7 @@ MyERR:
         Exit Sub
 myerr:
         FileClose(KiFile)
-        MessageBox.Show(t.問122, mg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        MessageBox.Show(t.問122, ml.mg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         System.IO.File.Delete(FN)
         List告示壁倍率.Items.Clear()
         If Dir(FN2) <> "" Then
@@ -155,7 +155,7 @@ myerr:
 
         Else
             ' With no source file, the list is left empty.
-            MessageBox.Show(t.問121, mg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(t.問121, ml.mg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
             Exit Sub
         End If
         KiFile = FreeFile()
@@ -180,7 +180,7 @@ myerr:
         Exit Sub
 myerr:
         FileClose(KiFile)
-        MessageBox.Show(t.問11, mg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        MessageBox.Show(t.問11, ml.mg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         System.IO.File.Delete(FN)
         tenpu_yobiSet()
     End Sub
@@ -199,7 +199,7 @@ myerr:
         Exit Sub
 myerr:
         FileClose(KiFile)
-        MessageBox.Show(t.問12, mg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        MessageBox.Show(t.問12, ml.mg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         System.IO.File.Delete(FN)
         tenpu_ChitaiSet()
     End Sub
@@ -225,7 +225,7 @@ myerr:
         Exit Sub
 myerr:
         FileClose(1)
-        MessageBox.Show(t.問5, mg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        MessageBox.Show(t.問5, ml.mg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         System.IO.File.Delete(YomikomiFileName)
         ' Nothing here resets this flag, so the caller has to clear it before the next read.
         MitubaErrChk = True
@@ -248,7 +248,7 @@ myerr:
         Exit Sub
 myerr:
         FileClose(1)
-        MessageBox.Show(t.問6, mg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        MessageBox.Show(t.問6, ml.mg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         System.IO.File.Delete(YomikomiFileName)
         MitubaErrChk = True
     End Sub

@@ -1,5 +1,9 @@
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
+    Private cadGraphics As Graphics
+    Private hutanMensekiText As String
+    Private inpData(1000, 7) As Object
+    Private inpCount As Integer
 
     Private Sub DrawHasiraHutanArea()
         '通し柱（逆さ文字）
