@@ -60,12 +60,12 @@ Partial Public Class maincad
                         ' When the row's flag is 1, no label is written for that row; the flag is
                         ' also stored on mainform, so it stays set after this method returns.
                         If ma.mh.SitumeiHyoji = 1 Then GoTo skip12
-                        PrintLine(DxfFileNo, dxfcode.mojiPoint2)  ''  柱符号出力
-                        PrintLine(DxfFileNo, dxfcode.mojiZahyouxy2)
-                        PrintLine(DxfFileNo, dxfcode.mojiHeight2)
-                        PrintLine(DxfFileNo, dxfcode.mojiAngle2) ''０角度
-                        PrintLine(DxfFileNo, dxfcode.mojiText2)     '' code
-                        PrintLine(DxfFileNo, dxfcode.mojiLayer2) ''ＸＹ
+                        PrintLine(DxfFileNo, ml.mojiPoint2)  ''  柱符号出力
+                        PrintLine(DxfFileNo, ml.mojiZahyouxy2)
+                        PrintLine(DxfFileNo, ml.mojiHeight2)
+                        PrintLine(DxfFileNo, ml.mojiAngle2) ''０角度
+                        PrintLine(DxfFileNo, ml.mojiText2)     '' code
+                        PrintLine(DxfFileNo, ml.mojiLayer2) ''ＸＹ
 
                         ' The label's X is the average of the first three outline points, shifted
                         ' by the drawing's X origin DxfWidthX(0), then moved left by half the text
@@ -73,31 +73,31 @@ Partial Public Class maincad
                         ' points 1000, 2000 and 3000, origin 500 and "C1": 2000 - 500 - 200 =
                         ' 1300.
                         PrintLine(DxfFileNo, (((JYOU(0) + JYOU(1) + JYOU(2)) / 3 - ma.mh.DxfWidthX(0)) - (Len(MY_STR) * 200 / 2))) ''  c文字中心を柱頭位置にする
-                        PrintLine(DxfFileNo, dxfcode.mojiZahyouy2)
+                        PrintLine(DxfFileNo, ml.mojiZahyouy2)
 
                         ' The Y centre uses the same three-point average less the origin
                         ' DxfWidthY(0), lowered by a fixed 125 units.
                         PrintLine(DxfFileNo, (((JYOUstr(0) + JYOUstr(1) + JYOUstr(2)) / 3 - ma.mh.DxfWidthY(0)) - 125))
 
-                        PrintLine(DxfFileNo, dxfcode.mojiHeight3)
-                        PrintLine(DxfFileNo, dxfcode.mojiAngle3)
-                        PrintLine(DxfFileNo, dxfcode.mojiLayer3)
+                        PrintLine(DxfFileNo, ml.mojiHeight3)
+                        PrintLine(DxfFileNo, ml.mojiAngle3)
+                        PrintLine(DxfFileNo, ml.mojiLayer3)
 
 
                         '日本文字を出力 
 
                         PrintLine(DxfFileNo, MY_STR)   '' code
-                        PrintLine(DxfFileNo, dxfcode.mojiTenkai2) ''ＸＹ
+                        PrintLine(DxfFileNo, ml.mojiTenkai2) ''ＸＹ
                         ' Type 1 ends the label with the scale record, other types with ATACho.
                         If ma.mh.DxfCADType = 1 Then
-                            PrintLine(DxfFileNo, dxfcode.scalecode) ''ＸＹ
+                            PrintLine(DxfFileNo, ml.scalecode) ''ＸＹ
                         Else
-                            PrintLine(DxfFileNo, dxfcode.ATACho) ''ＸＹ
+                            PrintLine(DxfFileNo, ml.ATACho) ''ＸＹ
                         End If
-                        PrintLine(DxfFileNo, dxfcode.mojiCodeEND)  '' 出力ANG
+                        PrintLine(DxfFileNo, ml.mojiCodeEND)  '' 出力ANG
 
-                        PrintLine(DxfFileNo, dxfcode.scalecode)
-                        PrintLine(DxfFileNo, dxfcode.dxfENDS)  '' 出力ANG
+                        PrintLine(DxfFileNo, ml.scalecode)
+                        PrintLine(DxfFileNo, ml.dxfENDS)  '' 出力ANG
                     End If
 skip12:
                 End If
@@ -113,26 +113,26 @@ END1:
     ''' </summary>
     Private Sub DXFMojiStart()
 
-        PrintLine(DxfFileNo, dxfcode.mojiPoint2)
-        PrintLine(DxfFileNo, dxfcode.mojiZahyouxy2)
-        PrintLine(DxfFileNo, dxfcode.mojiHeight1)
-        PrintLine(DxfFileNo, dxfcode.mojiAngle2)
-        PrintLine(DxfFileNo, dxfcode.mojiText2)
+        PrintLine(DxfFileNo, ml.mojiPoint2)
+        PrintLine(DxfFileNo, ml.mojiZahyouxy2)
+        PrintLine(DxfFileNo, ml.mojiHeight1)
+        PrintLine(DxfFileNo, ml.mojiAngle2)
+        PrintLine(DxfFileNo, ml.mojiText2)
 
     End Sub
 
     Private Sub DXFMojiEnd()
 
-        PrintLine(DxfFileNo, dxfcode.mojiTenkai2)
+        PrintLine(DxfFileNo, ml.mojiTenkai2)
         ' Type 1 writes the shared scale record, other types write the form's mojiScale.
         If ma.mh.DxfCADType = 1 Then
-            PrintLine(DxfFileNo, dxfcode.scalecode)
+            PrintLine(DxfFileNo, ml.scalecode)
         Else
             PrintLine(DxfFileNo, mojiScale)
         End If
-        PrintLine(DxfFileNo, dxfcode.mojiCodeEND)
-        PrintLine(DxfFileNo, dxfcode.scalecode)
-        PrintLine(DxfFileNo, dxfcode.dxfENDS)
+        PrintLine(DxfFileNo, ml.mojiCodeEND)
+        PrintLine(DxfFileNo, ml.scalecode)
+        PrintLine(DxfFileNo, ml.dxfENDS)
 
     End Sub
 
@@ -141,66 +141,66 @@ END1:
     ''' </summary>
     Private Sub DXFWakuLine1()
 
-        PrintLine(DxfFileNo, dxfcode.lineStart)
-        PrintLine(DxfFileNo, dxfcode.mojiZahyouxy2)
-        PrintLine(DxfFileNo, dxfcode.lineName)
-        PrintLine(DxfFileNo, dxfcode.lineCode1)
-        PrintLine(DxfFileNo, dxfcode.lineCode2)
-        PrintLine(DxfFileNo, dxfcode.mojiAngle2)
-        PrintLine(DxfFileNo, dxfcode.lineType1)
-        PrintLine(DxfFileNo, dxfcode.mojiLayer2)
+        PrintLine(DxfFileNo, ml.lineStart)
+        PrintLine(DxfFileNo, ml.mojiZahyouxy2)
+        PrintLine(DxfFileNo, ml.lineName)
+        PrintLine(DxfFileNo, ml.lineCode1)
+        PrintLine(DxfFileNo, ml.lineCode2)
+        PrintLine(DxfFileNo, ml.mojiAngle2)
+        PrintLine(DxfFileNo, ml.lineType1)
+        PrintLine(DxfFileNo, ml.mojiLayer2)
         PrintLine(DxfFileNo, WakuX)
-        PrintLine(DxfFileNo, dxfcode.mojiZahyouy2)
+        PrintLine(DxfFileNo, ml.mojiZahyouy2)
         PrintLine(DxfFileNo, WakuY)
-        PrintLine(DxfFileNo, dxfcode.lineZahyoux2)
+        PrintLine(DxfFileNo, ml.lineZahyoux2)
         PrintLine(DxfFileNo, WakuX + 18100)
-        PrintLine(DxfFileNo, dxfcode.lineZahyouy2)
+        PrintLine(DxfFileNo, ml.lineZahyouy2)
         PrintLine(DxfFileNo, WakuY)
-        PrintLine(DxfFileNo, dxfcode.dxfENDS)
+        PrintLine(DxfFileNo, ml.dxfENDS)
 
     End Sub
 
     Private Sub DXFWakuLine2()
 
-        PrintLine(DxfFileNo, dxfcode.lineStart)
-        PrintLine(DxfFileNo, dxfcode.mojiZahyouxy2)
-        PrintLine(DxfFileNo, dxfcode.lineName)
-        PrintLine(DxfFileNo, dxfcode.lineCode1)
-        PrintLine(DxfFileNo, dxfcode.lineCode2)
-        PrintLine(DxfFileNo, dxfcode.mojiAngle2)
-        PrintLine(DxfFileNo, dxfcode.lineType1)
-        PrintLine(DxfFileNo, dxfcode.mojiLayer2)
+        PrintLine(DxfFileNo, ml.lineStart)
+        PrintLine(DxfFileNo, ml.mojiZahyouxy2)
+        PrintLine(DxfFileNo, ml.lineName)
+        PrintLine(DxfFileNo, ml.lineCode1)
+        PrintLine(DxfFileNo, ml.lineCode2)
+        PrintLine(DxfFileNo, ml.mojiAngle2)
+        PrintLine(DxfFileNo, ml.lineType1)
+        PrintLine(DxfFileNo, ml.mojiLayer2)
         ' Same as DXFWakuLine1, but the line starts 3500 units to the right.
         PrintLine(DxfFileNo, WakuX + 3500)
-        PrintLine(DxfFileNo, dxfcode.mojiZahyouy2)
+        PrintLine(DxfFileNo, ml.mojiZahyouy2)
         PrintLine(DxfFileNo, WakuY)
-        PrintLine(DxfFileNo, dxfcode.lineZahyoux2)
+        PrintLine(DxfFileNo, ml.lineZahyoux2)
         PrintLine(DxfFileNo, WakuX + 18100)
-        PrintLine(DxfFileNo, dxfcode.lineZahyouy2)
+        PrintLine(DxfFileNo, ml.lineZahyouy2)
         PrintLine(DxfFileNo, WakuY)
-        PrintLine(DxfFileNo, dxfcode.dxfENDS)
+        PrintLine(DxfFileNo, ml.dxfENDS)
 
     End Sub
 
     Private Sub DXFWakuLine3()
 
-        PrintLine(DxfFileNo, dxfcode.lineStart)
-        PrintLine(DxfFileNo, dxfcode.mojiZahyouxy2)
-        PrintLine(DxfFileNo, dxfcode.lineName)
-        PrintLine(DxfFileNo, dxfcode.lineCode1)
-        PrintLine(DxfFileNo, dxfcode.lineCode2)
-        PrintLine(DxfFileNo, dxfcode.mojiAngle2)
+        PrintLine(DxfFileNo, ml.lineStart)
+        PrintLine(DxfFileNo, ml.mojiZahyouxy2)
+        PrintLine(DxfFileNo, ml.lineName)
+        PrintLine(DxfFileNo, ml.lineCode1)
+        PrintLine(DxfFileNo, ml.lineCode2)
+        PrintLine(DxfFileNo, ml.mojiAngle2)
         ' Same span as DXFWakuLine1, drawn with line type 2.
-        PrintLine(DxfFileNo, dxfcode.lineType2)
-        PrintLine(DxfFileNo, dxfcode.mojiLayer2)
+        PrintLine(DxfFileNo, ml.lineType2)
+        PrintLine(DxfFileNo, ml.mojiLayer2)
         PrintLine(DxfFileNo, WakuX)
-        PrintLine(DxfFileNo, dxfcode.mojiZahyouy2)
+        PrintLine(DxfFileNo, ml.mojiZahyouy2)
         PrintLine(DxfFileNo, WakuY)
-        PrintLine(DxfFileNo, dxfcode.lineZahyoux2)
+        PrintLine(DxfFileNo, ml.lineZahyoux2)
         PrintLine(DxfFileNo, WakuX + 18100)
-        PrintLine(DxfFileNo, dxfcode.lineZahyouy2)
+        PrintLine(DxfFileNo, ml.lineZahyouy2)
         PrintLine(DxfFileNo, WakuY)
-        PrintLine(DxfFileNo, dxfcode.dxfENDS)
+        PrintLine(DxfFileNo, ml.dxfENDS)
 
     End Sub
 
@@ -210,56 +210,56 @@ END1:
     ''' </summary>
     Private Sub DXFWakuBox()
 
-        PrintLine(DxfFileNo, dxfcode.lineStart)
-        PrintLine(DxfFileNo, dxfcode.mojiZahyouxy2)
-        PrintLine(DxfFileNo, dxfcode.lineName)
-        PrintLine(DxfFileNo, dxfcode.lineCode1)
-        PrintLine(DxfFileNo, dxfcode.lineCode2)
-        PrintLine(DxfFileNo, dxfcode.mojiAngle2)
-        PrintLine(DxfFileNo, dxfcode.lineType1)
-        PrintLine(DxfFileNo, dxfcode.mojiLayer2)
+        PrintLine(DxfFileNo, ml.lineStart)
+        PrintLine(DxfFileNo, ml.mojiZahyouxy2)
+        PrintLine(DxfFileNo, ml.lineName)
+        PrintLine(DxfFileNo, ml.lineCode1)
+        PrintLine(DxfFileNo, ml.lineCode2)
+        PrintLine(DxfFileNo, ml.mojiAngle2)
+        PrintLine(DxfFileNo, ml.lineType1)
+        PrintLine(DxfFileNo, ml.mojiLayer2)
         PrintLine(DxfFileNo, WakuX)
-        PrintLine(DxfFileNo, dxfcode.mojiZahyouy2)
+        PrintLine(DxfFileNo, ml.mojiZahyouy2)
         PrintLine(DxfFileNo, WakuY)
-        PrintLine(DxfFileNo, dxfcode.lineZahyoux2)
+        PrintLine(DxfFileNo, ml.lineZahyoux2)
         PrintLine(DxfFileNo, WakuX + 18100)
-        PrintLine(DxfFileNo, dxfcode.lineZahyouy2)
+        PrintLine(DxfFileNo, ml.lineZahyouy2)
         PrintLine(DxfFileNo, WakuY)
-        PrintLine(DxfFileNo, dxfcode.dxfENDS)
+        PrintLine(DxfFileNo, ml.dxfENDS)
 
-        PrintLine(DxfFileNo, dxfcode.lineStart)
-        PrintLine(DxfFileNo, dxfcode.mojiZahyouxy2)
-        PrintLine(DxfFileNo, dxfcode.lineName)
-        PrintLine(DxfFileNo, dxfcode.lineCode1)
-        PrintLine(DxfFileNo, dxfcode.lineCode2)
-        PrintLine(DxfFileNo, dxfcode.mojiAngle2)
-        PrintLine(DxfFileNo, dxfcode.lineType1)
-        PrintLine(DxfFileNo, dxfcode.mojiLayer2)
+        PrintLine(DxfFileNo, ml.lineStart)
+        PrintLine(DxfFileNo, ml.mojiZahyouxy2)
+        PrintLine(DxfFileNo, ml.lineName)
+        PrintLine(DxfFileNo, ml.lineCode1)
+        PrintLine(DxfFileNo, ml.lineCode2)
+        PrintLine(DxfFileNo, ml.mojiAngle2)
+        PrintLine(DxfFileNo, ml.lineType1)
+        PrintLine(DxfFileNo, ml.mojiLayer2)
         PrintLine(DxfFileNo, WakuX)
-        PrintLine(DxfFileNo, dxfcode.mojiZahyouy2)
+        PrintLine(DxfFileNo, ml.mojiZahyouy2)
         PrintLine(DxfFileNo, WakuY2)
-        PrintLine(DxfFileNo, dxfcode.lineZahyoux2)
+        PrintLine(DxfFileNo, ml.lineZahyoux2)
         PrintLine(DxfFileNo, WakuX)
-        PrintLine(DxfFileNo, dxfcode.lineZahyouy2)
+        PrintLine(DxfFileNo, ml.lineZahyouy2)
         PrintLine(DxfFileNo, WakuY)
-        PrintLine(DxfFileNo, dxfcode.dxfENDS)
+        PrintLine(DxfFileNo, ml.dxfENDS)
 
-        PrintLine(DxfFileNo, dxfcode.lineStart)
-        PrintLine(DxfFileNo, dxfcode.mojiZahyouxy2)
-        PrintLine(DxfFileNo, dxfcode.lineName)
-        PrintLine(DxfFileNo, dxfcode.lineCode1)
-        PrintLine(DxfFileNo, dxfcode.lineCode2)
-        PrintLine(DxfFileNo, dxfcode.mojiAngle2)
-        PrintLine(DxfFileNo, dxfcode.lineType1)
-        PrintLine(DxfFileNo, dxfcode.mojiLayer2)
+        PrintLine(DxfFileNo, ml.lineStart)
+        PrintLine(DxfFileNo, ml.mojiZahyouxy2)
+        PrintLine(DxfFileNo, ml.lineName)
+        PrintLine(DxfFileNo, ml.lineCode1)
+        PrintLine(DxfFileNo, ml.lineCode2)
+        PrintLine(DxfFileNo, ml.mojiAngle2)
+        PrintLine(DxfFileNo, ml.lineType1)
+        PrintLine(DxfFileNo, ml.mojiLayer2)
         PrintLine(DxfFileNo, WakuX + 18100)
-        PrintLine(DxfFileNo, dxfcode.mojiZahyouy2)
+        PrintLine(DxfFileNo, ml.mojiZahyouy2)
         PrintLine(DxfFileNo, WakuY2)
-        PrintLine(DxfFileNo, dxfcode.lineZahyoux2)
+        PrintLine(DxfFileNo, ml.lineZahyoux2)
         PrintLine(DxfFileNo, WakuX + 18100)
-        PrintLine(DxfFileNo, dxfcode.lineZahyouy2)
+        PrintLine(DxfFileNo, ml.lineZahyouy2)
         PrintLine(DxfFileNo, WakuY)
-        PrintLine(DxfFileNo, dxfcode.dxfENDS)
+        PrintLine(DxfFileNo, ml.dxfENDS)
 
     End Sub
 End Class

@@ -12,7 +12,7 @@ Partial Public Class maincad
     Private Sub 簡易線除去ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 全壁長ライン削除ToolStripMenuItem.Click
         Dim num As Integer
         Dim i As Integer
-        If MessageBox.Show(MsgText.ConfirmDeleteWallLines, MsgText.ConfirmCaption, _
+        If MessageBox.Show(ml.ConfirmDeleteWallLines, ml.kfm, _
             MessageBoxButtons.YesNo, _
                    MessageBoxIcon.Question, _
                    MessageBoxDefaultButton.Button2) = System.Windows.Forms.DialogResult.Yes Then
@@ -34,7 +34,7 @@ Partial Public Class maincad
                 RefreshKabetyoData()
                 GamenSaihyoji()
             Else
-                MessageBox.Show(MsgText.NoWallLinesMessage, MsgText.InfoCaption, _
+                MessageBox.Show(ml.NoWallLinesMessage, ml.InfoCaption, _
                                     MessageBoxButtons.OK, _
                                     MessageBoxIcon.Asterisk)
             End If
@@ -56,7 +56,7 @@ Partial Public Class maincad
         Dim buff As String = ""
         Dim bufoutput As String = ""
         If Radio屋根仕上11.Checked = True Then
-            If System.Windows.Forms.MessageBox.Show(MsgText.ConfirmRoofFinish1, MsgText.ConfirmCaption, _
+            If System.Windows.Forms.MessageBox.Show(ml.ConfirmRoofFinish1, ml.kfm, _
              MessageBoxButtons.YesNo, _
                 MessageBoxIcon.Question, _
                 System.Windows.Forms.MessageBoxDefaultButton.Button2) = System.Windows.Forms.DialogResult.No Then
@@ -66,7 +66,7 @@ Partial Public Class maincad
             ChitairyokuKankyo(11) = Val(Text屋根仕上重量12.Text)
             ChitairyokuKankyo(12) = Val(Text屋根仕上重量13.Text)
         ElseIf Radio屋根仕上12.Checked = True Then
-            If System.Windows.Forms.MessageBox.Show(MsgText.ConfirmRoofFinish2, MsgText.ConfirmCaption, _
+            If System.Windows.Forms.MessageBox.Show(ml.ConfirmRoofFinish2, ml.kfm, _
              MessageBoxButtons.YesNo, _
                 MessageBoxIcon.Question, _
                 System.Windows.Forms.MessageBoxDefaultButton.Button2) = System.Windows.Forms.DialogResult.No Then
@@ -76,7 +76,7 @@ Partial Public Class maincad
             ChitairyokuKankyo(14) = Val(Text屋根仕上重量12.Text)
             ChitairyokuKankyo(15) = Val(Text屋根仕上重量13.Text)
         ElseIf Radio屋根仕上13.Checked = True Then
-            If System.Windows.Forms.MessageBox.Show(MsgText.ConfirmRoofFinish3, MsgText.ConfirmCaption, _
+            If System.Windows.Forms.MessageBox.Show(ml.ConfirmRoofFinish3, ml.kfm, _
              MessageBoxButtons.YesNo, _
                 MessageBoxIcon.Question, _
                 System.Windows.Forms.MessageBoxDefaultButton.Button2) = System.Windows.Forms.DialogResult.No Then
@@ -86,7 +86,7 @@ Partial Public Class maincad
             ChitairyokuKankyo(17) = Val(Text屋根仕上重量12.Text)
             ChitairyokuKankyo(18) = Val(Text屋根仕上重量13.Text)
         ElseIf Radio屋根仕上14.Checked = True Then
-            If System.Windows.Forms.MessageBox.Show(MsgText.ConfirmRoofFinish4, MsgText.ConfirmCaption, _
+            If System.Windows.Forms.MessageBox.Show(ml.ConfirmRoofFinish4, ml.kfm, _
              MessageBoxButtons.YesNo, _
                 MessageBoxIcon.Question, _
                 System.Windows.Forms.MessageBoxDefaultButton.Button2) = System.Windows.Forms.DialogResult.No Then
@@ -106,7 +106,7 @@ Partial Public Class maincad
         ChitairyokuKankyo(23) = Val(Text屋根地震時積載1.Text)
         ' Deleting the old file first matters: binary FileOpen does not truncate, so a shorter new
         ' write would leave old trailing bytes in place.
-        bufoutput = KihonFolder + MsgText.KankyoFileName
+        bufoutput = KihonFolder + ml.nhb
         buff = Dir(bufoutput, FileAttribute.Normal)
 
         If buff <> "" Then
@@ -135,7 +135,7 @@ Partial Public Class maincad
     Private Sub 地耐力登録3_Click(sender As Object, e As EventArgs) Handles Button地耐力登録3.Click
         Dim buff As String = ""
         Dim bufoutput As String = ""
-        If System.Windows.Forms.MessageBox.Show(MsgText.ConfirmAttic, MsgText.ConfirmCaption, _
+        If System.Windows.Forms.MessageBox.Show(ml.ConfirmAttic, ml.kfm, _
         MessageBoxButtons.YesNo, _
            MessageBoxIcon.Question, _
            System.Windows.Forms.MessageBoxDefaultButton.Button2) = System.Windows.Forms.DialogResult.No Then
@@ -145,7 +145,7 @@ Partial Public Class maincad
         ChitairyokuKankyo(31) = Val(Text小屋裏積載1.Text)
         ChitairyokuKankyo(32) = Val(Text小屋裏地震時積載1.Text)
         ChitairyokuSiyo(1) = Text小屋裏仕上Ｒ層.Text
-        bufoutput = KihonFolder + MsgText.KankyoFileName
+        bufoutput = KihonFolder + ml.nhb
         buff = Dir(bufoutput, FileAttribute.Normal)
 
         If buff <> "" Then
@@ -170,7 +170,7 @@ Partial Public Class maincad
         Dim buff As String = ""
         Dim check As Integer = 0
         If Radio外壁仕上11.Checked = True Then
-            If System.Windows.Forms.MessageBox.Show(MsgText.ConfirmOuterWallFinish1, MsgText.ConfirmCaption, _
+            If System.Windows.Forms.MessageBox.Show(ml.ConfirmOuterWallFinish1, ml.kfm, _
              MessageBoxButtons.YesNo, _
              MessageBoxIcon.Question, _
              System.Windows.Forms.MessageBoxDefaultButton.Button2) = System.Windows.Forms.DialogResult.No Then
@@ -180,7 +180,7 @@ Partial Public Class maincad
             ChitairyokuKankyo(41) = Val(Text外壁仕上重量12.Text)
             ChitairyokuKankyo(42) = Val(Text外壁仕上重量13.Text)
         ElseIf Radio外壁仕上12.Checked = True Then
-            If System.Windows.Forms.MessageBox.Show(MsgText.ConfirmOuterWallFinish2, MsgText.ConfirmCaption, _
+            If System.Windows.Forms.MessageBox.Show(ml.ConfirmOuterWallFinish2, ml.kfm, _
              MessageBoxButtons.YesNo, _
              MessageBoxIcon.Question, _
              System.Windows.Forms.MessageBoxDefaultButton.Button2) = System.Windows.Forms.DialogResult.No Then
@@ -190,7 +190,7 @@ Partial Public Class maincad
             ChitairyokuKankyo(44) = Val(Text外壁仕上重量12.Text)
             ChitairyokuKankyo(45) = Val(Text外壁仕上重量13.Text)
         ElseIf Radio外壁仕上13.Checked = True Then
-            If System.Windows.Forms.MessageBox.Show(MsgText.ConfirmOuterWallFinish3, MsgText.ConfirmCaption, _
+            If System.Windows.Forms.MessageBox.Show(ml.ConfirmOuterWallFinish3, ml.kfm, _
              MessageBoxButtons.YesNo, _
              MessageBoxIcon.Question, _
              System.Windows.Forms.MessageBoxDefaultButton.Button2) = System.Windows.Forms.DialogResult.No Then
@@ -207,7 +207,7 @@ Partial Public Class maincad
         ' This question is asked even after a finish was confirmed, and it defaults to Yes.
         ' Answering No still saves the chosen finish triplet. Only with option 10 does No end
         ' without writing.
-        If System.Windows.Forms.MessageBox.Show(MsgText.ConfirmOuterWallExtra, MsgText.ConfirmCaption, _
+        If System.Windows.Forms.MessageBox.Show(ml.ConfirmOuterWallExtra, ml.kfm, _
          MessageBoxButtons.YesNo, _
          MessageBoxIcon.Question, _
          MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.Yes Then
@@ -217,7 +217,7 @@ Partial Public Class maincad
         End If
 
 
-        buff = KihonFolder + MsgText.KankyoFileName
+        buff = KihonFolder + ml.nhb
         ' Unlike the other handlers, buff holds the path here and bufoutput holds the Dir result.
         bufoutput = Dir(buff, FileAttribute.Normal)
 
@@ -243,7 +243,7 @@ Partial Public Class maincad
     Private Sub 外壁開口面積率登録_Click(sender As Object, e As EventArgs) Handles Button外壁開口面積率登録.Click
         Dim buff As String = ""
         Dim bufoutput As String = ""
-        If System.Windows.Forms.MessageBox.Show(MsgText.ConfirmOuterWallOpening, MsgText.ConfirmCaption, _
+        If System.Windows.Forms.MessageBox.Show(ml.ConfirmOuterWallOpening, ml.kfm, _
          MessageBoxButtons.YesNo, _
          MessageBoxIcon.Question, _
          System.Windows.Forms.MessageBoxDefaultButton.Button2) = System.Windows.Forms.DialogResult.No Then
@@ -252,7 +252,7 @@ Partial Public Class maincad
         ChitairyokuKankyo(49) = Val(Text外壁開口率1.Text)
 
 
-        bufoutput = KihonFolder + MsgText.KankyoFileName
+        bufoutput = KihonFolder + ml.nhb
         buff = Dir(bufoutput, FileAttribute.Normal)
 
         If buff <> "" Then
@@ -276,14 +276,14 @@ Partial Public Class maincad
     Private Sub Button内壁開口面積率登録_Click(sender As Object, e As EventArgs) Handles Button内壁開口面積率登録.Click
         Dim buff As String = ""
         Dim bufoutput As String = ""
-        If System.Windows.Forms.MessageBox.Show(MsgText.ConfirmInnerWallOpening, MsgText.ConfirmCaption, _
+        If System.Windows.Forms.MessageBox.Show(ml.ConfirmInnerWallOpening, ml.kfm, _
          MessageBoxButtons.YesNo, _
          MessageBoxIcon.Question, _
          System.Windows.Forms.MessageBoxDefaultButton.Button2) = System.Windows.Forms.DialogResult.No Then
             Exit Sub
         End If
         ChitairyokuKankyo(56) = Val(Text内壁開口率1.Text)
-        bufoutput = KihonFolder + MsgText.KankyoFileName
+        bufoutput = KihonFolder + ml.nhb
         buff = Dir(bufoutput, FileAttribute.Normal)
 
         If buff <> "" Then
@@ -309,7 +309,7 @@ Partial Public Class maincad
         Dim buff As String = ""
         Dim bufoutput As String = ""
         If Radio内壁仕上11.Checked = True Then
-            If System.Windows.Forms.MessageBox.Show(MsgText.ConfirmInnerWallFinish1, MsgText.ConfirmCaption, _
+            If System.Windows.Forms.MessageBox.Show(ml.ConfirmInnerWallFinish1, ml.kfm, _
                    MessageBoxButtons.YesNo, _
                    MessageBoxIcon.Question, _
                    System.Windows.Forms.MessageBoxDefaultButton.Button2) = System.Windows.Forms.DialogResult.No Then
@@ -319,7 +319,7 @@ Partial Public Class maincad
             ChitairyokuKankyo(51) = Val(Text内壁仕上重量12.Text)
             ChitairyokuKankyo(52) = Val(Text内壁仕上重量13.Text)
         ElseIf Radio内壁仕上12.Checked = True Then
-            If System.Windows.Forms.MessageBox.Show(MsgText.ConfirmInnerWallFinish2, MsgText.ConfirmCaption, _
+            If System.Windows.Forms.MessageBox.Show(ml.ConfirmInnerWallFinish2, ml.kfm, _
              MessageBoxButtons.YesNo, _
                 MessageBoxIcon.Question, _
                 System.Windows.Forms.MessageBoxDefaultButton.Button2) = System.Windows.Forms.DialogResult.No Then
@@ -332,7 +332,7 @@ Partial Public Class maincad
             Exit Sub
         End If
 
-        bufoutput = KihonFolder + MsgText.KankyoFileName
+        bufoutput = KihonFolder + ml.nhb
         buff = Dir(bufoutput, FileAttribute.Normal)
 
         If buff <> "" Then
@@ -359,7 +359,7 @@ Partial Public Class maincad
         Dim bufoutput As String = ""
         If Radio床仕上11.Checked = True Then
 
-            If System.Windows.Forms.MessageBox.Show(MsgText.ConfirmFloorFinish1, MsgText.ConfirmCaption, _
+            If System.Windows.Forms.MessageBox.Show(ml.ConfirmFloorFinish1, ml.kfm, _
              MessageBoxButtons.YesNo, _
                 MessageBoxIcon.Question, _
                 System.Windows.Forms.MessageBoxDefaultButton.Button2) = System.Windows.Forms.DialogResult.No Then
@@ -369,7 +369,7 @@ Partial Public Class maincad
             ChitairyokuKankyo(61) = Val(Text床仕上重量12.Text)
             ChitairyokuKankyo(62) = Val(Text床仕上重量13.Text)
         ElseIf Radio床仕上12.Checked = True Then
-            If System.Windows.Forms.MessageBox.Show(MsgText.ConfirmFloorFinish2, MsgText.ConfirmCaption, _
+            If System.Windows.Forms.MessageBox.Show(ml.ConfirmFloorFinish2, ml.kfm, _
               MessageBoxButtons.YesNo, _
                 MessageBoxIcon.Question, _
                 System.Windows.Forms.MessageBoxDefaultButton.Button2) = System.Windows.Forms.DialogResult.No Then
@@ -386,7 +386,7 @@ Partial Public Class maincad
         ' Floor live and seismic loads are stored for either finish option.
         ChitairyokuKankyo(66) = Val(Text床積載荷重1.Text)
         ChitairyokuKankyo(67) = Val(Text床地震時積載荷重1.Text)
-        bufoutput = KihonFolder + MsgText.KankyoFileName
+        bufoutput = KihonFolder + ml.nhb
         buff = Dir(bufoutput, FileAttribute.Normal)
 
         If buff <> "" Then
@@ -411,7 +411,7 @@ Partial Public Class maincad
     Private Sub Buttonバルコニー登録7_Click(sender As Object, e As EventArgs) Handles Button地耐力登録7.Click
         Dim buff As String = ""
         Dim bufoutput As String = ""
-        If System.Windows.Forms.MessageBox.Show(MsgText.ConfirmBalcony, MsgText.ConfirmCaption, _
+        If System.Windows.Forms.MessageBox.Show(ml.ConfirmBalcony, ml.kfm, _
         MessageBoxButtons.YesNo, _
            MessageBoxIcon.Question, _
            System.Windows.Forms.MessageBoxDefaultButton.Button2) = System.Windows.Forms.DialogResult.No Then
@@ -422,7 +422,7 @@ Partial Public Class maincad
         ChitairyokuKankyo(72) = Val(Textバル地震時積載1.Text)
         ChitairyokuSiyo(2) = Textバル仕上２層.Text
 
-        bufoutput = KihonFolder + MsgText.KankyoFileName
+        bufoutput = KihonFolder + ml.nhb
         buff = Dir(bufoutput, FileAttribute.Normal)
 
         If buff <> "" Then
@@ -448,7 +448,7 @@ Partial Public Class maincad
         Dim bufoutput As String = ""
         ' The default button is Yes here, unlike the other registration prompts, so Enter
         ' confirms.
-        If System.Windows.Forms.MessageBox.Show(MsgText.ConfirmSimpleFoundation, MsgText.ConfirmCaption, _
+        If System.Windows.Forms.MessageBox.Show(ml.ConfirmSimpleFoundation, ml.kfm, _
          MessageBoxButtons.YesNo, _
                 MessageBoxIcon.Question, _
                 System.Windows.Forms.MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.No Then
@@ -463,7 +463,7 @@ Partial Public Class maincad
         ChitairyokuKankyo(84) = Text簡ベタ基礎厚.Text
         ChitairyokuKankyo(85) = Text簡ベタ基礎コン重.Text
 
-        bufoutput = KihonFolder + MsgText.KankyoFileName
+        bufoutput = KihonFolder + ml.nhb
         buff = Dir(bufoutput, FileAttribute.Normal)
 
         If buff <> "" Then

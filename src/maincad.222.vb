@@ -132,7 +132,7 @@ Label_Jump_1:
             Call jsKaze()
         Else
             jsWarning6 = True
-            Call MessageBox.Show(My.MsgKabeCHK6.msc90a, My.common.strAppname, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+            Call MessageBox.Show(ml.msc90a, ml.strAppname, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
         End If
     End Sub
 
@@ -273,9 +273,9 @@ Label_Jump_5:
         ' The message depends on which weight mode was checked: the detailed entered weights or
         ' the simple weight table.
         If 建物重量選択Chk = True Then
-            Call MessageBox.Show(My.MsgKabeCHK6.msm69, My.common.strAppname, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+            Call MessageBox.Show(ml.msm69, ml.strAppname, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
         Else
-            Call MessageBox.Show(My.MsgKabeCHK6.msm65, My.common.strAppname, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+            Call MessageBox.Show(ml.msm65, ml.strAppname, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
         End If
 
     End Sub
@@ -326,7 +326,7 @@ Label_Jump_5:
         Exit Sub
 
 Label_Jump_0:
-        Call MessageBox.Show(My.MsgKabeCHK6.msm68, My.common.strAppname, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+        Call MessageBox.Show(ml.msm68, ml.strAppname, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
 
     End Sub
     ''' <summary>
@@ -399,7 +399,7 @@ Label_Jump_0:
                 End If
             Else '//簡易重量
                 If Combo簡易重量屋根仕様.Text <> "" Then
-                    zstr0 = My.common.strHeavyRoofKey
+                    zstr0 = ml.strHeavyRoofKey
                     ' The comparison is binary, so the key must match exactly in case and width.
                     ' Any text without the key is treated as a light roof, and an empty combo
                     ' skips the check.
@@ -422,7 +422,7 @@ Label_Jump_0:
             ' other value skips the check. On these paths the very heavy class is never required.
             If 建物重量選択3Chk = 1 Then
                 If Combo柱負担屋根仕様.Text <> "" Then
-                    zstr0 = My.common.strHeavyRoofKey
+                    zstr0 = ml.strHeavyRoofKey
                     If InStr(Combo柱負担屋根仕様.Text, zstr0, CompareMethod.Binary) > 0 Then
                         If Radio重い屋根建物.Checked = False Then
                             GoTo Label_Jump_7
@@ -437,7 +437,7 @@ Label_Jump_0:
                 End If
             ElseIf 建物重量選択3Chk = 2 Then
                 If Label早見表要素5.Text <> "" Then
-                    zstr0 = My.common.strHeavyRoofKey
+                    zstr0 = ml.strHeavyRoofKey
                     If InStr(Label早見表要素5.Text, zstr0, CompareMethod.Binary) > 0 Then
                         If Radio重い屋根建物.Checked = False Then
                             GoTo Label_Jump_7
@@ -452,7 +452,7 @@ Label_Jump_0:
                 End If
             ElseIf 建物重量選択3Chk = 3 Then
                 If Combo柱負担屋根仕様.Text <> "" Then
-                    zstr0 = My.common.strHeavyRoofKey
+                    zstr0 = ml.strHeavyRoofKey
                     If InStr(Combo柱負担屋根仕様.Text, zstr0, CompareMethod.Binary) > 0 Then
                         If Radio重い屋根建物.Checked = False Then
                             GoTo Label_Jump_7
@@ -475,13 +475,13 @@ Label_Jump_0:
 
 ' Each target shows one message and leaves, so only the first mismatch is reported.
 Label_Jump_6:
-        Call MessageBox.Show(My.MsgKabeCHK6.msc26, My.common.strAppname, MessageBoxButtons.OK, MessageBoxIcon.Asterisk, MessageBoxDefaultButton.Button1)
+        Call MessageBox.Show(ml.msc26, ml.strAppname, MessageBoxButtons.OK, MessageBoxIcon.Asterisk, MessageBoxDefaultButton.Button1)
         Exit Sub
 Label_Jump_7:
-        Call MessageBox.Show(My.MsgKabeCHK6.msc27, My.common.strAppname, MessageBoxButtons.OK, MessageBoxIcon.Asterisk, MessageBoxDefaultButton.Button1)
+        Call MessageBox.Show(ml.msc27, ml.strAppname, MessageBoxButtons.OK, MessageBoxIcon.Asterisk, MessageBoxDefaultButton.Button1)
         Exit Sub
 Label_Jump_8:
-        Call MessageBox.Show(My.MsgKabeCHK6.msc34, My.common.strAppname, MessageBoxButtons.OK, MessageBoxIcon.Asterisk, MessageBoxDefaultButton.Button1)
+        Call MessageBox.Show(ml.msc34, ml.strAppname, MessageBoxButtons.OK, MessageBoxIcon.Asterisk, MessageBoxDefaultButton.Button1)
         Exit Sub
 
     End Sub
@@ -508,7 +508,7 @@ Label_Jump_8:
                 Me.Label壁仕倍率計.ForeColor = Color.Black
             End If
 
-            Me.Label壁仕倍率計.Text = Format(ix1, My.common.strRateFormat)
+            Me.Label壁仕倍率計.Text = Format(ix1, ml.strRateFormat)
         End If
 
 
@@ -547,7 +547,7 @@ Label_Jump_8:
                 If Val(Me.Label壁仕倍率計.Text) = ix1 Then
                     Me.LabelＮ値倍率計.Text = ""
                 Else
-                    Me.LabelＮ値倍率計.Text = Format(ix1, My.common.strRateFormat)
+                    Me.LabelＮ値倍率計.Text = Format(ix1, ml.strRateFormat)
                 End If
             End If
         End If
@@ -598,7 +598,7 @@ Label_Jump_8:
         If ix1 = 0 Then
             Me.LabelＮ値倍率計.Text = ""
         Else
-            Me.LabelＮ値倍率計.Text = Format(ix1, My.common.strRateFormat)
+            Me.LabelＮ値倍率計.Text = Format(ix1, ml.strRateFormat)
         End If
 
     End Sub

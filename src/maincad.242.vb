@@ -46,18 +46,18 @@ Partial Public Class maincad
         ' empty.
         If Combo柱負担２径２階規格3.Text = "" Then
 
-        ElseIf Combo柱負担２径２階規格3.Text = ms.sy3ji5ro_kyoku Then
+        ElseIf Combo柱負担２径２階規格3.Text = ma.ml.ndo() Then
 
 
             ' Finds the three marker rows for this standard: species header, grade header and
             ' strength header. Only indices 0 to 380 are scanned. If a marker appears twice, the
             ' last occurrence wins. A marker that is not found leaves its index at 0.
             For i = 0 To 380
-                If HasiraKyodo(i) = ms.sy3ji5ro_syu Then
+                If HasiraKyodo(i) = ma.ml.ndp() Then
                     Saisyo = i
-                ElseIf HasiraKyodo(i) = ms.sy3ji5ro_tokyu Then
+                ElseIf HasiraKyodo(i) = ma.ml.ndq() Then
                     Saidai = i
-                ElseIf HasiraKyodo(i) = ms.sy3ji5ro_kyodo Then
+                ElseIf HasiraKyodo(i) = ma.ml.ndr() Then
                     Count = i
                 End If
             Next
@@ -82,14 +82,14 @@ Partial Public Class maincad
             Combo柱負担２径２階等級3.Items.Add("")
 
 
-        ElseIf Combo柱負担２径２階規格3.Text = ms.sy3ji4ro_kyoku Then
+        ElseIf Combo柱負担２径２階規格3.Text = ma.ml.nds() Then
 
             For i = 0 To 380
-                If HasiraKyodo(i) = ms.sy3ji4ro_syu Then
+                If HasiraKyodo(i) = ma.ml.ndt() Then
                     Saisyo = i
-                ElseIf HasiraKyodo(i) = ms.sy3ji4ro_tokyu Then
+                ElseIf HasiraKyodo(i) = ma.ml.ndu() Then
                     Saidai = i
-                ElseIf HasiraKyodo(i) = ms.sy3ji4ro_kyodo Then
+                ElseIf HasiraKyodo(i) = ma.ml.ndv() Then
                     Count = i
                 End If
             Next
@@ -107,15 +107,15 @@ Partial Public Class maincad
             Next
             Combo柱負担２径２階等級3.Items.Add("")
 
-        ElseIf Combo柱負担２径２階規格3.Text = ms.sy2ji4ro_kyoku Then
+        ElseIf Combo柱負担２径２階規格3.Text = ma.ml.nay() Then
 
 
             For i = 0 To 380
-                If HasiraKyodo(i) = ms.sy2ji4ro_syu Then
+                If HasiraKyodo(i) = ma.ml.ndw() Then
                     Saisyo = i
-                ElseIf HasiraKyodo(i) = ms.sy2ji4ro_tokyu Then
+                ElseIf HasiraKyodo(i) = ma.ml.ndx() Then
                     Saidai = i
-                ElseIf HasiraKyodo(i) = ms.sy2ji4ro_kyodo Then
+                ElseIf HasiraKyodo(i) = ma.ml.ndy() Then
                     Count = i
                 End If
             Next
@@ -134,15 +134,15 @@ Partial Public Class maincad
             Combo柱負担２径２階等級3.Items.Add("")
 
 
-        ElseIf Combo柱負担２径２階規格3.Text = ms.sy2ji35hon_kyoku Then
+        ElseIf Combo柱負担２径２階規格3.Text = ma.ml.ndz() Then
 
 
             For i = 0 To 380
-                If HasiraKyodo(i) = ms.sy2ji35hon_syu Then
+                If HasiraKyodo(i) = ma.ml.nea() Then
                     Saisyo = i
-                ElseIf HasiraKyodo(i) = ms.sy2ji35hon_tokyu Then
+                ElseIf HasiraKyodo(i) = ma.ml.neb() Then
                     Saidai = i
-                ElseIf HasiraKyodo(i) = ms.sy2ji35hon_kyodo Then
+                ElseIf HasiraKyodo(i) = ma.ml.nec() Then
                     Count = i
                 End If
             Next
@@ -160,14 +160,14 @@ Partial Public Class maincad
             Next
             Combo柱負担２径２階等級3.Items.Add("")
 
-        ElseIf Combo柱負担２径２階規格3.Text = ms.sy390_kyoku Then
+        ElseIf Combo柱負担２径２階規格3.Text = ma.ml.ned() Then
 
             For i = 0 To 380
-                If HasiraKyodo(i) = ms.sy390_syu Then
+                If HasiraKyodo(i) = ma.ml.nee() Then
                     Saisyo = i
-                ElseIf HasiraKyodo(i) = ms.sy390_tokyu Then
+                ElseIf HasiraKyodo(i) = ma.ml.nef() Then
                     Saidai = i
-                ElseIf HasiraKyodo(i) = ms.sy390_kyodo Then
+                ElseIf HasiraKyodo(i) = ma.ml.neg() Then
                     Count = i
                 End If
             Next
@@ -312,15 +312,15 @@ Partial Public Class maincad
 
         If Combo柱負担２径１階規格1.Text = "" Then
 
-        ElseIf Combo柱負担２径１階規格1.Text = ms.sy3ji5ro_kyoku Then
+        ElseIf Combo柱負担２径１階規格1.Text = ma.ml.ndo() Then
 
 
             For i = 0 To 380
-                If HasiraKyodo(i) = ms.sy3ji5ro_syu Then
+                If HasiraKyodo(i) = ma.ml.ndp() Then
                     Saisyo = i
-                ElseIf HasiraKyodo(i) = ms.sy3ji5ro_tokyu Then
+                ElseIf HasiraKyodo(i) = ma.ml.ndq() Then
                     Saidai = i
-                ElseIf HasiraKyodo(i) = ms.sy3ji5ro_kyodo Then
+                ElseIf HasiraKyodo(i) = ma.ml.ndr() Then
                     Count = i
                 End If
             Next
@@ -339,14 +339,14 @@ Partial Public Class maincad
             Combo柱負担２径１階等級1.Items.Add("")
 
 
-        ElseIf Combo柱負担２径１階規格1.Text = ms.sy3ji4ro_kyoku Then
+        ElseIf Combo柱負担２径１階規格1.Text = ma.ml.nds() Then
 
             For i = 0 To 380
-                If HasiraKyodo(i) = ms.sy3ji4ro_syu Then
+                If HasiraKyodo(i) = ma.ml.ndt() Then
                     Saisyo = i
-                ElseIf HasiraKyodo(i) = ms.sy3ji4ro_tokyu Then
+                ElseIf HasiraKyodo(i) = ma.ml.ndu() Then
                     Saidai = i
-                ElseIf HasiraKyodo(i) = ms.sy3ji4ro_kyodo Then
+                ElseIf HasiraKyodo(i) = ma.ml.ndv() Then
                     Count = i
                 End If
             Next
@@ -364,15 +364,15 @@ Partial Public Class maincad
             Next
             Combo柱負担２径１階等級1.Items.Add("")
 
-        ElseIf Combo柱負担２径１階規格1.Text = ms.sy2ji4ro_kyoku Then
+        ElseIf Combo柱負担２径１階規格1.Text = ma.ml.nay() Then
 
 
             For i = 0 To 380
-                If HasiraKyodo(i) = ms.sy2ji4ro_syu Then
+                If HasiraKyodo(i) = ma.ml.ndw() Then
                     Saisyo = i
-                ElseIf HasiraKyodo(i) = ms.sy2ji4ro_tokyu Then
+                ElseIf HasiraKyodo(i) = ma.ml.ndx() Then
                     Saidai = i
-                ElseIf HasiraKyodo(i) = ms.sy2ji4ro_kyodo Then
+                ElseIf HasiraKyodo(i) = ma.ml.ndy() Then
                     Count = i
                 End If
             Next
@@ -391,15 +391,15 @@ Partial Public Class maincad
             Combo柱負担２径１階等級1.Items.Add("")
 
 
-        ElseIf Combo柱負担２径１階規格1.Text = ms.sy2ji35hon_kyoku Then
+        ElseIf Combo柱負担２径１階規格1.Text = ma.ml.ndz() Then
 
 
             For i = 0 To 380
-                If HasiraKyodo(i) = ms.sy2ji35hon_syu Then
+                If HasiraKyodo(i) = ma.ml.nea() Then
                     Saisyo = i
-                ElseIf HasiraKyodo(i) = ms.sy2ji35hon_tokyu Then
+                ElseIf HasiraKyodo(i) = ma.ml.neb() Then
                     Saidai = i
-                ElseIf HasiraKyodo(i) = ms.sy2ji35hon_kyodo Then
+                ElseIf HasiraKyodo(i) = ma.ml.nec() Then
                     Count = i
                 End If
             Next
@@ -417,14 +417,14 @@ Partial Public Class maincad
             Next
             Combo柱負担２径１階等級1.Items.Add("")
 
-        ElseIf Combo柱負担２径１階規格1.Text = ms.sy390_kyoku Then
+        ElseIf Combo柱負担２径１階規格1.Text = ma.ml.ned() Then
 
             For i = 0 To 380
-                If HasiraKyodo(i) = ms.sy390_syu Then
+                If HasiraKyodo(i) = ma.ml.nee() Then
                     Saisyo = i
-                ElseIf HasiraKyodo(i) = ms.sy390_tokyu Then
+                ElseIf HasiraKyodo(i) = ma.ml.nef() Then
                     Saidai = i
-                ElseIf HasiraKyodo(i) = ms.sy390_kyodo Then
+                ElseIf HasiraKyodo(i) = ma.ml.neg() Then
                     Count = i
                 End If
             Next
@@ -554,15 +554,15 @@ Partial Public Class maincad
 
         If Combo柱負担２径１階規格2.Text = "" Then
 
-        ElseIf Combo柱負担２径１階規格2.Text = ms.sy3ji5ro_kyoku Then
+        ElseIf Combo柱負担２径１階規格2.Text = ma.ml.ndo() Then
 
 
             For i = 0 To 380
-                If HasiraKyodo(i) = ms.sy3ji5ro_syu Then
+                If HasiraKyodo(i) = ma.ml.ndp() Then
                     Saisyo = i
-                ElseIf HasiraKyodo(i) = ms.sy3ji5ro_tokyu Then
+                ElseIf HasiraKyodo(i) = ma.ml.ndq() Then
                     Saidai = i
-                ElseIf HasiraKyodo(i) = ms.sy3ji5ro_kyodo Then
+                ElseIf HasiraKyodo(i) = ma.ml.ndr() Then
                     Count = i
                 End If
             Next
@@ -581,14 +581,14 @@ Partial Public Class maincad
             Combo柱負担２径１階等級2.Items.Add("")
 
 
-        ElseIf Combo柱負担２径１階規格2.Text = ms.sy3ji4ro_kyoku Then
+        ElseIf Combo柱負担２径１階規格2.Text = ma.ml.nds() Then
 
             For i = 0 To 380
-                If HasiraKyodo(i) = ms.sy3ji4ro_syu Then
+                If HasiraKyodo(i) = ma.ml.ndt() Then
                     Saisyo = i
-                ElseIf HasiraKyodo(i) = ms.sy3ji4ro_tokyu Then
+                ElseIf HasiraKyodo(i) = ma.ml.ndu() Then
                     Saidai = i
-                ElseIf HasiraKyodo(i) = ms.sy3ji4ro_kyodo Then
+                ElseIf HasiraKyodo(i) = ma.ml.ndv() Then
                     Count = i
                 End If
             Next
@@ -606,15 +606,15 @@ Partial Public Class maincad
             Next
             Combo柱負担２径１階等級2.Items.Add("")
 
-        ElseIf Combo柱負担２径１階規格2.Text = ms.sy2ji4ro_kyoku Then
+        ElseIf Combo柱負担２径１階規格2.Text = ma.ml.nay() Then
 
 
             For i = 0 To 380
-                If HasiraKyodo(i) = ms.sy2ji4ro_syu Then
+                If HasiraKyodo(i) = ma.ml.ndw() Then
                     Saisyo = i
-                ElseIf HasiraKyodo(i) = ms.sy2ji4ro_tokyu Then
+                ElseIf HasiraKyodo(i) = ma.ml.ndx() Then
                     Saidai = i
-                ElseIf HasiraKyodo(i) = ms.sy2ji4ro_kyodo Then
+                ElseIf HasiraKyodo(i) = ma.ml.ndy() Then
                     Count = i
                 End If
             Next
@@ -633,15 +633,15 @@ Partial Public Class maincad
             Combo柱負担２径１階等級2.Items.Add("")
 
 
-        ElseIf Combo柱負担２径１階規格2.Text = ms.sy2ji35hon_kyoku Then
+        ElseIf Combo柱負担２径１階規格2.Text = ma.ml.ndz() Then
 
 
             For i = 0 To 380
-                If HasiraKyodo(i) = ms.sy2ji35hon_syu Then
+                If HasiraKyodo(i) = ma.ml.nea() Then
                     Saisyo = i
-                ElseIf HasiraKyodo(i) = ms.sy2ji35hon_tokyu Then
+                ElseIf HasiraKyodo(i) = ma.ml.neb() Then
                     Saidai = i
-                ElseIf HasiraKyodo(i) = ms.sy2ji35hon_kyodo Then
+                ElseIf HasiraKyodo(i) = ma.ml.nec() Then
                     Count = i
                 End If
             Next
@@ -659,14 +659,14 @@ Partial Public Class maincad
             Next
             Combo柱負担２径１階等級2.Items.Add("")
 
-        ElseIf Combo柱負担２径１階規格2.Text = ms.sy390_kyoku Then
+        ElseIf Combo柱負担２径１階規格2.Text = ma.ml.ned() Then
 
             For i = 0 To 380
-                If HasiraKyodo(i) = ms.sy390_syu Then
+                If HasiraKyodo(i) = ma.ml.nee() Then
                     Saisyo = i
-                ElseIf HasiraKyodo(i) = ms.sy390_tokyu Then
+                ElseIf HasiraKyodo(i) = ma.ml.nef() Then
                     Saidai = i
-                ElseIf HasiraKyodo(i) = ms.sy390_kyodo Then
+                ElseIf HasiraKyodo(i) = ma.ml.neg() Then
                     Count = i
                 End If
             Next

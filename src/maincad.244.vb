@@ -71,13 +71,13 @@ Partial Public Class maincad
         If Kaidate = 0 Then
             ' Val reads empty or non-numeric text as 0, so an unset grade fails this test.
             If (Val(Label柱負担２径１階強度1.Text) > 0 Or Val(Label柱負担２径１階強度2.Text) > 0 Or Val(Label柱負担２径１階強度3.Text) > 0) = False Then
-                MessageBox.Show(mozi.flSelectSoudan, mozi.msgTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.flSelectSoudan, ml.msgTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                 Exit Sub
             End If
         ElseIf Kaidate = 1 Then
             If (Val(Label柱負担２径１階強度1.Text) > 0 Or Val(Label柱負担２径１階強度2.Text) > 0 Or Val(Label柱負担２径１階強度3.Text) > 0) = False Then
                 If (Val(Label柱負担２径２階強度1.Text) > 0 Or Val(Label柱負担２径２階強度2.Text) > 0 Or Val(Label柱負担２径２階強度3.Text) > 0) = False Then
-                    MessageBox.Show(mozi.flSelectSoudan, mozi.msgTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                    MessageBox.Show(ml.flSelectSoudan, ml.msgTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                     Exit Sub
                 End If
             End If
@@ -87,7 +87,7 @@ Partial Public Class maincad
         ' slenderness limit.
         If KeisanHoho = 12 Then
             If Val(Label柱負担１階支荷重.Text) <= 0 Then
-                MessageBox.Show(mozi.flInputShi, mozi.msgTitle, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Exclamation, System.Windows.Forms.MessageBoxDefaultButton.Button1)
+                MessageBox.Show(ml.flInputShi, ml.msgTitle, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Exclamation, System.Windows.Forms.MessageBoxDefaultButton.Button1)
                 Exit Sub
             Else
             End If
@@ -101,7 +101,7 @@ Partial Public Class maincad
 
                 ' The area is reformatted before it is read back below, so the calculation uses
                 ' the value as displayed.
-                Text詳細柱負担負担面積.Text = Format(Val(Text詳細柱負担負担面積.Text), mozi.kfa)
+                Text詳細柱負担負担面積.Text = Format(Val(Text詳細柱負担負担面積.Text), ml.kfa)
 
                 ' All six diameter labels go back to the normal window colour, the second-storey
                 ' ones included in single-storey mode.
@@ -217,7 +217,7 @@ Partial Public Class maincad
                     Exit Sub
                 End If
 
-                Text詳細柱負担負担面積.Text = Format(Val(Text詳細柱負担負担面積.Text), mozi.kfa)
+                Text詳細柱負担負担面積.Text = Format(Val(Text詳細柱負担負担面積.Text), ml.kfa)
 
                 Label柱負担２径２階小径1.BackColor = System.Drawing.Color.FromKnownColor(Drawing.KnownColor.Window)
                 Label柱負担２径２階小径2.BackColor = System.Drawing.Color.FromKnownColor(Drawing.KnownColor.Window)
@@ -390,7 +390,7 @@ Partial Public Class maincad
                     Exit Sub
                 End If
 
-                Text詳細柱負担負担面積.Text = Format(Val(Text詳細柱負担負担面積.Text), mozi.kfa)
+                Text詳細柱負担負担面積.Text = Format(Val(Text詳細柱負担負担面積.Text), ml.kfa)
 
                 Label柱負担２径２階小径1.BackColor = System.Drawing.Color.FromKnownColor(Drawing.KnownColor.Window)
                 Label柱負担２径２階小径2.BackColor = System.Drawing.Color.FromKnownColor(Drawing.KnownColor.Window)
@@ -480,7 +480,7 @@ Partial Public Class maincad
                     Exit Sub
                 End If
 
-                Text詳細柱負担負担面積.Text = Format(Val(Text詳細柱負担負担面積.Text), mozi.kfa)
+                Text詳細柱負担負担面積.Text = Format(Val(Text詳細柱負担負担面積.Text), ml.kfa)
 
                 Label柱負担２径２階小径1.BackColor = System.Drawing.Color.FromKnownColor(Drawing.KnownColor.Window)
                 Label柱負担２径２階小径2.BackColor = System.Drawing.Color.FromKnownColor(Drawing.KnownColor.Window)

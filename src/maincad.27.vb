@@ -177,26 +177,26 @@ Partial Public Class maincad
                 If ma.mh.建物重量選択Chk Then
 
                 End If
-                ' Tab visibility goes through tabPageHelper by index, not through the TabPage
+                ' Tab visibility goes through iiy by index, not through the TabPage
                 ' controls.
-                tabPageHelper.ChangeTabPageVisible(7, False)
+                iiy.ChangeTabPageVisible(7, False)
                 Group多雪区域.Enabled = True
             ElseIf ma.mh.KeisanHoho = 12 Then
                 If ma.mh.建物重量選択3Chk = 1 Then
-                    tabPageHelper.ChangeTabPageVisible(7, True)
+                    iiy.ChangeTabPageVisible(7, True)
                 ElseIf ma.mh.建物重量選択3Chk = 2 Then
                     Radio計算方法12.Checked = True
                     Radio建物重量3.Checked = True
                 ElseIf ma.mh.建物重量選択3Chk = 3 Then
-                    tabPageHelper.ChangeTabPageVisible(7, False)
+                    iiy.ChangeTabPageVisible(7, False)
                 End If
                 RadioButton負担.Enabled = False
                 RadioButton床剛性.Enabled = False
                 RadioButton耐力壁線.Enabled = False
                 ToolStripＲ階.Enabled = False
-                tabPageHelper.ChangeTabPageVisible(4, False)
-                tabPageHelper.ChangeTabPageVisible(5, False)
-                tabPageHelper.ChangeTabPageVisible(6, False)
+                iiy.ChangeTabPageVisible(4, False)
+                iiy.ChangeTabPageVisible(5, False)
+                iiy.ChangeTabPageVisible(6, False)
                 GroupBox117.Visible = False
 
                 Group柱負担1.Visible = True
@@ -240,7 +240,7 @@ Partial Public Class maincad
                 End If
                 Group柱負担4.Visible = True
                 Radio建物重量4.Enabled = True
-                tabPageHelper.ChangeTabPageVisible(7, True)
+                iiy.ChangeTabPageVisible(7, True)
             ElseIf ma.mh.KeisanHoho = 12 Then
                 If ma.mh.建物重量選択3Chk = 1 Then
                     Group多雪区域.Enabled = False
@@ -251,11 +251,11 @@ Partial Public Class maincad
                     Button積雪状態呼出.ForeColor = Color.LightGray
                     Button積雪状態呼出.BackColor = Color.FromKnownColor(KnownColor.Control)
                     Radio積雪無.Checked = True
-                    tabPageHelper.ChangeTabPageVisible(7, True)
+                    iiy.ChangeTabPageVisible(7, True)
                 ElseIf ma.mh.建物重量選択3Chk = 2 Then
-                    tabPageHelper.ChangeTabPageVisible(7, False)
+                    iiy.ChangeTabPageVisible(7, False)
                 ElseIf ma.mh.建物重量選択3Chk = 3 Then
-                    tabPageHelper.ChangeTabPageVisible(7, False)
+                    iiy.ChangeTabPageVisible(7, False)
                 End If
                 If Check方法2性能.Checked Then
                     Group多雪区域.Enabled = True

@@ -18,64 +18,64 @@ Partial Public Class maincad
         ' Tags 1 to 20 map to columns A to T in order. Any other Tag leaves the label text
         ' unchanged.
         If sender.Tag = 1 Then
-            Label特殊壁仕様2.Text = 複数列事前説明.Ａ列
+            Label特殊壁仕様2.Text = ml.Ａ列
         End If
         If sender.Tag = 2 Then
-            Label特殊壁仕様2.Text = 複数列事前説明.Ｂ列
+            Label特殊壁仕様2.Text = ml.Ｂ列
         End If
         If sender.Tag = 3 Then
-            Label特殊壁仕様2.Text = 複数列事前説明.Ｃ列
+            Label特殊壁仕様2.Text = ml.Ｃ列
         End If
         If sender.Tag = 4 Then
-            Label特殊壁仕様2.Text = 複数列事前説明.Ｄ列
+            Label特殊壁仕様2.Text = ml.Ｄ列
         End If
         If sender.Tag = 5 Then
-            Label特殊壁仕様2.Text = 複数列事前説明.Ｅ列
+            Label特殊壁仕様2.Text = ml.Ｅ列
         End If
         If sender.Tag = 6 Then
-            Label特殊壁仕様2.Text = 複数列事前説明.Ｆ列
+            Label特殊壁仕様2.Text = ml.Ｆ列
         End If
         If sender.Tag = 7 Then
-            Label特殊壁仕様2.Text = 複数列事前説明.Ｇ列
+            Label特殊壁仕様2.Text = ml.Ｇ列
         End If
         If sender.Tag = 8 Then
-            Label特殊壁仕様2.Text = 複数列事前説明.Ｈ列
+            Label特殊壁仕様2.Text = ml.Ｈ列
         End If
         If sender.Tag = 9 Then
-            Label特殊壁仕様2.Text = 複数列事前説明.Ｉ列
+            Label特殊壁仕様2.Text = ml.Ｉ列
         End If
         If sender.Tag = 10 Then
-            Label特殊壁仕様2.Text = 複数列事前説明.Ｊ列
+            Label特殊壁仕様2.Text = ml.Ｊ列
         End If
         If sender.Tag = 11 Then
-            Label特殊壁仕様2.Text = 複数列事前説明.Ｋ列
+            Label特殊壁仕様2.Text = ml.Ｋ列
         End If
         If sender.Tag = 12 Then
-            Label特殊壁仕様2.Text = 複数列事前説明.Ｌ列
+            Label特殊壁仕様2.Text = ml.Ｌ列
         End If
         If sender.Tag = 13 Then
-            Label特殊壁仕様2.Text = 複数列事前説明.Ｍ列
+            Label特殊壁仕様2.Text = ml.Ｍ列
         End If
         If sender.Tag = 14 Then
-            Label特殊壁仕様2.Text = 複数列事前説明.Ｎ列
+            Label特殊壁仕様2.Text = ml.Ｎ列
         End If
         If sender.Tag = 15 Then
-            Label特殊壁仕様2.Text = 複数列事前説明.Ｏ列
+            Label特殊壁仕様2.Text = ml.Ｏ列
         End If
         If sender.Tag = 16 Then
-            Label特殊壁仕様2.Text = 複数列事前説明.Ｐ列
+            Label特殊壁仕様2.Text = ml.Ｐ列
         End If
         If sender.Tag = 17 Then
-            Label特殊壁仕様2.Text = 複数列事前説明.Ｑ列
+            Label特殊壁仕様2.Text = ml.Ｑ列
         End If
         If sender.Tag = 18 Then
-            Label特殊壁仕様2.Text = 複数列事前説明.Ｒ列
+            Label特殊壁仕様2.Text = ml.Ｒ列
         End If
         If sender.Tag = 19 Then
-            Label特殊壁仕様2.Text = 複数列事前説明.Ｓ列
+            Label特殊壁仕様2.Text = ml.Ｓ列
         End If
         If sender.Tag = 20 Then
-            Label特殊壁仕様2.Text = 複数列事前説明.Ｔ列
+            Label特殊壁仕様2.Text = ml.Ｔ列
         End If
         'ファイルの設定は無効にする
         ファイルToolStripMenuItem.Enabled = False

@@ -333,9 +333,9 @@ Partial Public Class maincad
             Exit Sub
         End If
 
-        tfb()
+        SitumeisyouHyouzi_henlyu()
 
-        ' This drops the last two characters of the text loaded by tfb(). If the text is shorter
+        ' This drops the last two characters of the text loaded by SitumeisyouHyouzi_henlyu(). If the text is shorter
         ' than two characters, Strings.Left gets a negative length and throws, which leads to L0.
         Text部屋名編集.Text = Strings.Left(Text部屋名編集.Text, Len(Text部屋名編集.Text) - 2)
 

@@ -19,7 +19,7 @@ Partial Public Class maincad
                 If Majide = MsgBoxResult.No Then
                     Exit Sub
                 End If
-                A = KihonFolder & ml.KANNAME
+                A = KihonFolder & ml.ұ
                 '-----------------------------------
                 DR = Dir(A)
                 ' Dir returns an empty string when the file is absent, so deletion happens only
@@ -41,9 +41,9 @@ Partial Public Class maincad
 
                 '-----------------------------------
                 List室名一覧.Items.Clear()
-                ' The list is cleared before GamenRekishi runs, and TITLEKEY plus a blank line are
+                ' The list is cleared before SitumeisyouHyouzi runs, and TITLEKEY plus a blank line are
                 ' appended after it.
-                Call GamenRekishi()  '履歴復元
+                Call SitumeisyouHyouzi()  '履歴復元
                 List室名一覧.Items.Add(ml.TITLEKEY)
                 List室名一覧.Items.Add("")
         End Select

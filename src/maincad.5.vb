@@ -52,6 +52,11 @@ Partial Public Class maincad
 
     Declare Function SetWindowPos Lib "user32.dll" (ByVal hWnd As IntPtr, ByVal hWndInsertAfter As IntPtr, ByVal X As Integer, ByVal Y As Integer, ByVal cx As Integer, ByVal cy As Integer, ByVal uFlags As Integer) As Integer
     Declare Function UnhookWindowsHookEx Lib "user32.dll" (ByVal hhk As Integer) As Integer
+    Declare Function SetWindowsHookEx Lib "user32.dll" (ByVal idHook As Integer, ByVal lpfn As tagCBTProc, ByVal hmod As IntPtr, ByVal dwThreadId As Integer) As Integer
+    Declare Function GetWindowLong Lib "user32.dll" (ByVal hwnd As IntPtr, ByVal nIndex As Integer) As IntPtr
+    Declare Function GetCurrentThreadId Lib "kernel32.dll" () As Integer
+    Private Const WH_CBT As Integer = 5
+    Private Const GWL_HINSTANCE As Integer = -6
     ''' <summary>
     ''' Auto lets the runtime choose the ANSI or Unicode entry point and marshals the two strings to
     ''' match.

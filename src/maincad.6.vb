@@ -72,17 +72,17 @@ Partial Public Class maincad
         End If
 
         ' Settings must be loaded here, before slots 95 and 96 are read below. A missing file
-        ' routes to set_kankyouPRO instead.
-        If Dir(KihonFolder & KANKYO, FileAttribute.Normal) = "" Then
-            set_kankyouPRO()
+        ' routes to tga instead.
+        If Dir(KihonFolder & ml.µЭ, FileAttribute.Normal) = "" Then
+            tga()
         Else
-            set_kankyou()
+            tenpu_yobiDraw()
         End If
 
-        If Dir(KihonFolder & ml.KABEKANKYO, FileAttribute.Normal) = "" Then
-            set_kabekankyouPRO()
+        If Dir(KihonFolder & ml.nhb, FileAttribute.Normal) = "" Then
+            tgc()
         Else
-            set_kabekankyou()
+            tenpu_CHITAIRYOKU()
         End If
 
         If KankyoSettei(95) = ml.FOZONMOJI Then
@@ -489,7 +489,7 @@ NETROCK:
 
         Siyoban = ""
 
-        tabpagecontrol = New TabPageCtrl(TabControl1)
+        iiy = New ma.mh.mj(TabControl1)
 
         ' Items 50 to 75 inclusive, 26 integer entries.
         For k = 50 To 75
@@ -724,9 +724,9 @@ BREAKLINE:
                 ' A WH_CBT hook local to this UI thread is installed before each dialog so CBTProc
                 ' sees its window creation. When the hook fails the dialog is skipped, but the
                 ' count has already been raised.
-                CBThook = SetWindowsHookEx(WH_CBT, AddressOf CBTProc, target_processlog, thisday_processlog)
+                hHook = SetWindowsHookEx(WH_CBT, AddressOf irx, target_processlog, thisday_processlog)
 
-                If (CBThook <> 0) Then
+                If (hHook <> 0) Then
 
                     Select Case MessageBox.Show(ml.ZAIKEI_MESSAGE2 & (3 - oyaku) & ml.ZAIKEI_MESSAGE3, ml.ZAIKEI_MESSAGE3_1, _
                            MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question, _
@@ -734,9 +734,9 @@ BREAKLINE:
 
                         Case DialogResult.Yes
                             NanameMojiHyojiChk = True
-                            KankyoSettei(59) = NANAMEMOJI
+                            KankyoSettei(59) = ml.Γ()
                             YkabeMojiHyojiChk = True
-                            KankyoSettei(69) = NANAMEMOJI
+                            KankyoSettei(69) = ml.Γ()
 
                         Case DialogResult.No
 
@@ -755,9 +755,9 @@ BREAKLINE:
             KankyoSettei(493) = oyaku
             target_processlog = GetWindowLong(Me.Handle, GWL_HINSTANCE)
             thisday_processlog = GetCurrentThreadId()
-            CBThook = SetWindowsHookEx(WH_CBT, AddressOf CBTProc, target_processlog, thisday_processlog)
+            hHook = SetWindowsHookEx(WH_CBT, AddressOf irx, target_processlog, thisday_processlog)
 
-            If (CBThook <> 0) Then
+            If (hHook <> 0) Then
 
                 Select Case MessageBox.Show(ml.ZAIKEI_MESSAGE5 & (3 - oyaku) & ml.ZAIKEI_MESSAGE3, _
                        ml.WAIT, MessageBoxButtons.OKCancel, _
@@ -781,9 +781,9 @@ BREAKLINE:
             KankyoSettei(499) = oyaku
             target_processlog = GetWindowLong(Me.Handle, GWL_HINSTANCE)
             thisday_processlog = GetCurrentThreadId()
-            CBThook = SetWindowsHookEx(WH_CBT, AddressOf CBTProc, target_processlog, thisday_processlog)
+            hHook = SetWindowsHookEx(WH_CBT, AddressOf irx, target_processlog, thisday_processlog)
 
-            If (CBThook <> 0) Then
+            If (hHook <> 0) Then
 
                 Select Case MessageBox.Show(ml.ZAIKEI_MESSAGE18 & (3 - oyaku) & ml.ZAIKEI_MESSAGE19, _
                        ml.WAIT, MessageBoxButtons.OKCancel, _
@@ -807,9 +807,9 @@ BREAKLINE:
             KankyoSettei(489) = oyaku
             target_processlog = GetWindowLong(Me.Handle, GWL_HINSTANCE)
             thisday_processlog = GetCurrentThreadId()
-            CBThook = SetWindowsHookEx(WH_CBT, AddressOf CBTProc, target_processlog, thisday_processlog)
+            hHook = SetWindowsHookEx(WH_CBT, AddressOf irx, target_processlog, thisday_processlog)
 
-            If (CBThook <> 0) Then
+            If (hHook <> 0) Then
 
                 Select Case MessageBox.Show(ml.ZAIKEI_MESSAGE8 & (3 - oyaku) & ml.ZAIKEI_MESSAGE9, _
                        ml.TESTVER, MessageBoxButtons.OKCancel, _
@@ -833,9 +833,9 @@ BREAKLINE:
             KankyoSettei(494) = oyaku
             target_processlog = GetWindowLong(Me.Handle, GWL_HINSTANCE)
             thisday_processlog = GetCurrentThreadId()
-            CBThook = SetWindowsHookEx(WH_CBT, AddressOf CBTProc, target_processlog, thisday_processlog)
+            hHook = SetWindowsHookEx(WH_CBT, AddressOf irx, target_processlog, thisday_processlog)
 
-            If (CBThook <> 0) Then
+            If (hHook <> 0) Then
 
                 Select Case MessageBox.Show(ml.ZAIKEI_MESSAGE20 & (3 - oyaku) & ml.ZAIKEI_MESSAGE9, _
                        ml.TESTVER, MessageBoxButtons.OKCancel, _
@@ -859,9 +859,9 @@ BREAKLINE:
             KankyoSettei(496) = oyaku
             target_processlog = GetWindowLong(Me.Handle, GWL_HINSTANCE)
             thisday_processlog = GetCurrentThreadId()
-            CBThook = SetWindowsHookEx(WH_CBT, AddressOf CBTProc, target_processlog, thisday_processlog)
+            hHook = SetWindowsHookEx(WH_CBT, AddressOf irx, target_processlog, thisday_processlog)
 
-            If (CBThook <> 0) Then
+            If (hHook <> 0) Then
 
                 Select Case MessageBox.Show(ml.ZAIKEI_MESSAGE22 & (3 - oyaku) & ml.ZAIKEI_MESSAGE23, _
                        ml.TESTVER, MessageBoxButtons.OKCancel, _
@@ -885,9 +885,9 @@ BREAKLINE:
             KankyoSettei(498) = oyaku
             target_processlog = GetWindowLong(Me.Handle, GWL_HINSTANCE)
             thisday_processlog = GetCurrentThreadId()
-            CBThook = SetWindowsHookEx(WH_CBT, AddressOf CBTProc, target_processlog, thisday_processlog)
+            hHook = SetWindowsHookEx(WH_CBT, AddressOf irx, target_processlog, thisday_processlog)
 
-            If (CBThook <> 0) Then
+            If (hHook <> 0) Then
 
                 Select Case MessageBox.Show(ml.ZAIKEI_MESSAGE24 & (3 - oyaku) & ml.ZAIKEI_MESSAGE25, _
                        ml.TESTVER, MessageBoxButtons.OKCancel, _
@@ -911,9 +911,9 @@ BREAKLINE:
             KankyoSettei(490) = oyaku
             target_processlog = GetWindowLong(Me.Handle, GWL_HINSTANCE)
             thisday_processlog = GetCurrentThreadId()
-            CBThook = SetWindowsHookEx(WH_CBT, AddressOf CBTProc, target_processlog, thisday_processlog)
+            hHook = SetWindowsHookEx(WH_CBT, AddressOf irx, target_processlog, thisday_processlog)
 
-            If (CBThook <> 0) Then
+            If (hHook <> 0) Then
 
                 Select Case MessageBox.Show(ml.ZAIKEI_MESSAGE10 & (3 - oyaku) & ml.ZAIKEI_MESSAGE11, _
                        ml.TESTVER, MessageBoxButtons.OKCancel, _
@@ -937,9 +937,9 @@ BREAKLINE:
             KankyoSettei(488) = oyaku
             target_processlog = GetWindowLong(Me.Handle, GWL_HINSTANCE)
             thisday_processlog = GetCurrentThreadId()
-            CBThook = SetWindowsHookEx(WH_CBT, AddressOf CBTProc, target_processlog, thisday_processlog)
+            hHook = SetWindowsHookEx(WH_CBT, AddressOf irx, target_processlog, thisday_processlog)
 
-            If (CBThook <> 0) Then
+            If (hHook <> 0) Then
 
                 Select Case MessageBox.Show(ml.ZAIKEI_MESSAGE12 & (3 - oyaku) & ml.ZAIKEI_MESSAGE13, _
                        ml.TESTVER, MessageBoxButtons.OKCancel, _
@@ -1206,8 +1206,8 @@ DONE:
         ' AppActivate raises when no window has that title, and the error is passed over.
         AppActivate(KIHONMAGVIEW)
 
-        ' Depends on tabpagecontrol created earlier in this method.
-        tabpagecontrol.ChangeTabPageVisible(7, False)
+        ' Depends on iiy created earlier in this method.
+        iiy.ChangeTabPageVisible(7, False)
 
         TopMost = False
 

@@ -16,39 +16,39 @@ Partial Public Class maincad
 
         ' Writes the default room-name list only when the file is absent. The recovery handlers
         ' delete it first so that this rebuilds it. One entry per line, listed in this order.
-        If Dir(KihonFolder & p.室名一覧) = "" Then
+        If Dir(KihonFolder & ml.ұ) = "" Then
             KiFile = FreeFile()
-            FileOpen(KiFile, KihonFolder & p.室名一覧, OpenMode.Output)
+            FileOpen(KiFile, KihonFolder & ml.ұ, OpenMode.Output)
 
-            PrintLine(KiFile, p.Ymd行)
-            PrintLine(KiFile, p.Time行)
-            PrintLine(KiFile, p.略称名称行)
-            PrintLine(KiFile, p.地名行)
-            PrintLine(KiFile, p.地域行)
-            PrintLine(KiFile, p.指定行)
-            PrintLine(KiFile, p.建物名行)
-            PrintLine(KiFile, p.建物区分行)
-            PrintLine(KiFile, p.工事区分行)
-            PrintLine(KiFile, p.建て方行)
-            PrintLine(KiFile, p.区域区分行)
-            PrintLine(KiFile, p.適用区分行)
-            PrintLine(KiFile, p.屋根重量行)
-            PrintLine(KiFile, p.垂木重量行)
-            PrintLine(KiFile, p.天井重量行)
-            PrintLine(KiFile, p.瓦重量行)
-            PrintLine(KiFile, p.筋交量行)
-            PrintLine(KiFile, p.外壁軸組行)
-            PrintLine(KiFile, p.内壁軸組行)
-            PrintLine(KiFile, p.独自壁1行)
-            PrintLine(KiFile, p.独自壁2行)
-            PrintLine(KiFile, p.独自壁3行)
-            PrintLine(KiFile, p.床工法行)
-            PrintLine(KiFile, p.床根太間隔行)
-            PrintLine(KiFile, p.床仕上重量行)
-            PrintLine(KiFile, p.床構造用合板行)
-            PrintLine(KiFile, p.立面方向行)
-            PrintLine(KiFile, p.床荷重行)
-            PrintLine(KiFile, p.建設地行)
+            PrintLine(KiFile, ml.Ymd行)
+            PrintLine(KiFile, ml.Time行)
+            PrintLine(KiFile, ml.略称名称行)
+            PrintLine(KiFile, ml.地名行)
+            PrintLine(KiFile, ml.地域行)
+            PrintLine(KiFile, ml.指定行)
+            PrintLine(KiFile, ml.建物名行)
+            PrintLine(KiFile, ml.建物区分行)
+            PrintLine(KiFile, ml.工事区分行)
+            PrintLine(KiFile, ml.建て方行)
+            PrintLine(KiFile, ml.区域区分行)
+            PrintLine(KiFile, ml.適用区分行)
+            PrintLine(KiFile, ml.屋根重量行)
+            PrintLine(KiFile, ml.垂木重量行)
+            PrintLine(KiFile, ml.天井重量行)
+            PrintLine(KiFile, ml.瓦重量行)
+            PrintLine(KiFile, ml.筋交量行)
+            PrintLine(KiFile, ml.外壁軸組行)
+            PrintLine(KiFile, ml.内壁軸組行)
+            PrintLine(KiFile, ml.独自壁1行)
+            PrintLine(KiFile, ml.独自壁2行)
+            PrintLine(KiFile, ml.独自壁3行)
+            PrintLine(KiFile, ml.床工法行)
+            PrintLine(KiFile, ml.床根太間隔行)
+            PrintLine(KiFile, ml.床仕上重量行)
+            PrintLine(KiFile, ml.床構造用合板行)
+            PrintLine(KiFile, ml.立面方向行)
+            PrintLine(KiFile, ml.床荷重行)
+            PrintLine(KiFile, ml.建設地行)
             FileClose(KiFile)
         End If
     End Sub
@@ -56,7 +56,7 @@ Partial Public Class maincad
 
     Private Sub SitumeisyouHyouzi()
         On Error GoTo MyERR
-        Dim FN As String = KihonFolder & p.室名一覧
+        Dim FN As String = KihonFolder & ml.ұ
 
         KiFile = FreeFile()
         FileOpen(KiFile, FN, OpenMode.Input)
@@ -69,7 +69,7 @@ Partial Public Class maincad
         Exit Sub
 MyERR:
         FileClose(KiFile)
-        MessageBox.Show(t.問123, ml.mg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        MessageBox.Show(ml.問123, ml.mg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         System.IO.File.Delete(FN)
         Kekka_ssk_Setu()
         ' Drops any names added before the read failed. An error raised during this recovery goes
@@ -87,21 +87,21 @@ MyERR:
 
     Private Sub SitumeisyouHyouzi_henlyu()
         On Error GoTo MyERR
-        Dim FN As String = KihonFolder & p.室名一覧
+        Dim FN As String = KihonFolder & ml.ұ
 
         KiFile = FreeFile()
         FileOpen(KiFile, FN, OpenMode.Input)
         Dim buf As String
         Do While Not EOF(KiFile)
             buf = LineInput(KiFile)
-            ' Every line, including the last, ends with p.改行コード.
-            Text部屋名編集.Text = Text部屋名編集.Text & buf & p.改行コード
+            ' Every line, including the last, ends with ml.改行コード.
+            Text部屋名編集.Text = Text部屋名編集.Text & buf & ml.改行コード
         Loop
         FileClose(KiFile)
         Exit Sub
 MyERR:
         FileClose(KiFile)
-        MessageBox.Show(t.問123, ml.mg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        MessageBox.Show(ml.問123, ml.mg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         System.IO.File.Delete(FN)
         Kekka_ssk_Setu()
         Text部屋名編集.Clear()
@@ -110,7 +110,7 @@ MyERR:
         Dim buf2 As String
         Do While Not EOF(KiFile)
             buf2 = LineInput(KiFile)
-            Text部屋名編集.Text = Text部屋名編集.Text & buf2 & p.改行コード
+            Text部屋名編集.Text = Text部屋名編集.Text & buf2 & ml.改行コード
         Loop
         FileClose(KiFile)
     End Sub
@@ -123,13 +123,13 @@ MyERR:
         Dim FN2 As String
 
         If Radio枠組壁工法.Checked = True Then
-            FN = KihonFolder & p.枠組壁ファイル
+            FN = KihonFolder & ml.枠組壁ファイル
             ' The same file name under the startup folder is the source copied back when the
             ' working copy is unreadable.
-            FN2 = Application.StartupPath & p.枠組壁ファイル
+            FN2 = Application.StartupPath & ml.枠組壁ファイル
         Else
-            FN = KihonFolder & p.集成ファイル
-            FN2 = Application.StartupPath & p.集成ファイル
+            FN = KihonFolder & ml.集成ファイル
+            FN2 = Application.StartupPath & ml.集成ファイル
         End If
 
         List告示壁倍率.Items.Clear()
@@ -143,7 +143,7 @@ MyERR:
         Exit Sub
 myerr:
         FileClose(KiFile)
-        MessageBox.Show(t.問122, ml.mg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        MessageBox.Show(ml.問122, ml.mg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         System.IO.File.Delete(FN)
         List告示壁倍率.Items.Clear()
         If Dir(FN2) <> "" Then
@@ -155,7 +155,7 @@ myerr:
 
         Else
             ' With no source file, the list is left empty.
-            MessageBox.Show(t.問121, ml.mg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.問121, ml.mg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
             Exit Sub
         End If
         KiFile = FreeFile()
@@ -169,26 +169,26 @@ myerr:
 
     Private Sub tenpu_yobiDraw()
         On Error GoTo myerr
-        Dim FN As String = KihonFolder & p.EXSET
+        Dim FN As String = KihonFolder & ml.µЭ
 
         KiFile = FreeFile()
         FileOpen(KiFile, FN, OpenMode.Binary, OpenAccess.Read)
         ' A binary read into KankyoSettei, so the file layout must match that structure exactly.
-        ' On failure the file is deleted and tenpu_yobiSet is called.
+        ' On failure the file is deleted and tga is called.
         FileGet(KiFile, KankyoSettei)
         FileClose(KiFile)
         Exit Sub
 myerr:
         FileClose(KiFile)
-        MessageBox.Show(t.問11, ml.mg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        MessageBox.Show(ml.問11, ml.mg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         System.IO.File.Delete(FN)
-        tenpu_yobiSet()
+        tga()
     End Sub
 
 
     Private Sub tenpu_CHITAIRYOKU()
         On Error GoTo myerr
-        Dim FN As String = KihonFolder & p.CHITAIRYOKU
+        Dim FN As String = KihonFolder & ml.nhb
 
         KiFile = FreeFile()
         FileOpen(KiFile, FN, OpenMode.Binary, OpenAccess.Read)
@@ -199,9 +199,9 @@ myerr:
         Exit Sub
 myerr:
         FileClose(KiFile)
-        MessageBox.Show(t.問12, ml.mg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        MessageBox.Show(ml.問12, ml.mg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         System.IO.File.Delete(FN)
-        tenpu_ChitaiSet()
+        tgc()
     End Sub
 
 
@@ -225,7 +225,7 @@ myerr:
         Exit Sub
 myerr:
         FileClose(1)
-        MessageBox.Show(t.問5, ml.mg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        MessageBox.Show(ml.問5, ml.mg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         System.IO.File.Delete(YomikomiFileName)
         ' Nothing here resets this flag, so the caller has to clear it before the next read.
         MitubaErrChk = True
@@ -248,7 +248,7 @@ myerr:
         Exit Sub
 myerr:
         FileClose(1)
-        MessageBox.Show(t.問6, ml.mg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        MessageBox.Show(ml.問6, ml.mg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         System.IO.File.Delete(YomikomiFileName)
         MitubaErrChk = True
     End Sub
