@@ -27,7 +27,7 @@ Partial Class maincad
 
         If i = 1 Then
             ' Only a No answer clears the line; any other result leaves it as drawn.
-            If MessageBox.Show(ma.wd.cd(), ma.wd.britcv(),
+            If MessageBox.Show(ma.ml.cd(), ma.ml.britcv(),
                                MessageBoxButtons.YesNo,
                                MessageBoxIcon.Question,
                                MessageBoxDefaultButton.Button1) <> System.Windows.Forms.DialogResult.No Then Exit Sub 'キャンセルされたとき
@@ -39,7 +39,7 @@ Partial Class maincad
             GamenSaihyoji()
 
         ElseIf i = 2 Then
-            If MessageBox.Show(ma.wd.ce(), ma.wd.britcv(),
+            If MessageBox.Show(ma.ml.ce(), ma.ml.britcv(),
                                MessageBoxButtons.YesNo,
                                MessageBoxIcon.Question,
                                MessageBoxDefaultButton.Button1) <> System.Windows.Forms.DialogResult.No Then Exit Sub 'キャンセルされたとき

@@ -38,7 +38,7 @@ Partial Public Class maincad
         End If
 
 
-        setugoFont = New System.Drawing.Font(Globals.Words.FontName(), fontSize, FontStyle.Bold)
+        setugoFont = New System.Drawing.Font(ma.ml.FontName(), fontSize, FontStyle.Bold)
 
         fmt = New Drawing.StringFormat()
 
@@ -46,7 +46,7 @@ Partial Public Class maincad
             '設定接合部計算しない時
 
 
-            setugoFont = New System.Drawing.Font(Globals.Words.FontName(), fontSize, FontStyle.Bold)
+            setugoFont = New System.Drawing.Font(ma.ml.FontName(), fontSize, FontStyle.Bold)
             For Kyo = 1 To ma.mh.LineCount
                 ' Column 0 equal to 400 selects joint records on the current storey. Column 10
                 ' holds the label text.
@@ -85,49 +85,49 @@ Partial Public Class maincad
                 For ii = 0 To ma.mh.SetugoTenY - 1
                     mBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
 
-                    setugoFont = New System.Drawing.Font(Globals.Words.FontName(), fontSize, FontStyle.Regular)
+                    setugoFont = New System.Drawing.Font(ma.ml.FontName(), fontSize, FontStyle.Regular)
 
                     If ma.mh.Kaisu = 1 Then
                         SetugoNo = ma.mh.Hyo3Kekka1(jj + 2, ii + 2)
 
                         ' The Fugo1 mark is removed only when FugoPrn1Chk is 0. This runs before
                         ' the Fugo2 test, so a stripped label is tested again.
-                        If ma.mh.FugoPrn1Chk = 0 And Strings.Left(SetugoNo, 1) = Globals.Words.Fugo1Mark() Then SetugoNo = Mid(SetugoNo, 2)
+                        If ma.mh.FugoPrn1Chk = 0 And Strings.Left(SetugoNo, 1) = ma.ml.luy() Then SetugoNo = Mid(SetugoNo, 2)
 
                         ' A Fugo2 label is always blue and bold. FugoPrn2Chk decides only whether
                         ' its mark is printed.
-                        If Strings.Left(SetugoNo, 1) = Globals.Words.Fugo2Mark() Then
+                        If Strings.Left(SetugoNo, 1) = ma.ml.mao() Then
                             If ma.mh.FugoPrn2Chk = 0 Then
                                 SetugoNo = Mid(SetugoNo, 2)
                             End If
                             mBrush = New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 255)))
 
-                            setugoFont = New Font(Globals.Words.FontName(), fontSize, FontStyle.Bold)
+                            setugoFont = New Font(ma.ml.FontName(), fontSize, FontStyle.Bold)
 
                         End If
 
 
                     ElseIf ma.mh.Kaisu = 2 Then
                         SetugoNo = ma.mh.Hyo3Kekka2(jj + 2, ii + 2)
-                        If ma.mh.FugoPrn1Chk = 0 And Strings.Left(SetugoNo, 1) = Globals.Words.Fugo1Mark() Then SetugoNo = Mid(SetugoNo, 2)
+                        If ma.mh.FugoPrn1Chk = 0 And Strings.Left(SetugoNo, 1) = ma.ml.luy() Then SetugoNo = Mid(SetugoNo, 2)
 
-                        If Strings.Left(SetugoNo, 1) = Globals.Words.Fugo2Mark() Then
+                        If Strings.Left(SetugoNo, 1) = ma.ml.mao() Then
                             If ma.mh.FugoPrn2Chk = 0 Then
                                 SetugoNo = Mid(SetugoNo, 2)
                             End If
                             mBrush = New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 255)))
-                            setugoFont = New System.Drawing.Font(Globals.Words.FontName(), fontSize, FontStyle.Bold)
+                            setugoFont = New System.Drawing.Font(ma.ml.FontName(), fontSize, FontStyle.Bold)
                         End If
                     End If
 
                     ' Joints whose label contains the Heimen mark are skipped entirely, with no
                     ' label, value or circle.
                     If ma.mh.SetugoHeimenChk = 1 Then
-                        If InStr(SetugoNo, Globals.Words.HeimenMark()) > 0 Then
+                        If InStr(SetugoNo, ma.ml.HeimenMark()) > 0 Then
                             Continue For
                         End If
                     End If
-                    If SetugoNo = Globals.Words.CadSourceText() Then SetugoNo = Globals.Words.CadDisplayText() 'キャド図化 ？その他みつからない
+                    If SetugoNo = ma.ml.kfs() Then SetugoNo = ma.ml.man() 'キャド図化 ？その他みつからない
 
                     iny.ScaleTransform(1, -1)
 
@@ -148,21 +148,21 @@ Partial Public Class maincad
                     ' blue bold.
                     mBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
 
-                    setugoFont = New System.Drawing.Font(Globals.Words.FontName(), fontSize, FontStyle.Regular)
+                    setugoFont = New System.Drawing.Font(ma.ml.FontName(), fontSize, FontStyle.Regular)
 
                     If ma.mh.KanaHyojiCHK = 2 Then
 
                         If ma.mh.Kaisu = 1 Then
-                            SetugoNo = Format(ma.mh.SetugoKekka1(jj + 2, ii + 2), Globals.Words.KekkaFormat())
+                            SetugoNo = Format(ma.mh.SetugoKekka1(jj + 2, ii + 2), ma.ml.kfa())
 
                         ElseIf ma.mh.Kaisu = 2 Then
-                            SetugoNo = Format(ma.mh.SetugoKekka2(jj + 2, ii + 2), Globals.Words.KekkaFormat())
+                            SetugoNo = Format(ma.mh.SetugoKekka2(jj + 2, ii + 2), ma.ml.kfa())
 
                         End If
 
                         ' When the formatted text equals the format pattern itself, no value is
                         ' written. Only the circle step runs for this joint.
-                        If SetugoNo = Globals.Words.KekkaFormat() Then
+                        If SetugoNo = ma.ml.kfa() Then
                             '勾配の時
                             GoTo TARGETB
 

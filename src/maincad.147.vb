@@ -46,7 +46,7 @@ Partial Public Class maincad
                         aa = ListBox1.Items(j).ToString
                         ' The split assumes lnb is one character and never appears inside a
                         ' number.
-                        gx1 = Val(Left(aa, InStr(aa, ma.ml.lnb) - 1)) - 50000
+                        gx1 = Val(Strings.Left(aa, InStr(aa, ma.ml.lnb) - 1)) - 50000
                         gy1 = Val(Mid(aa, InStr(aa, ma.ml.lnb) + 1)) - 50000
                         ' A point counts as a duplicate when both x and y are within SakuzuGosa,
                         ' inclusive. The first point stored is kept and later near points are
@@ -68,7 +68,7 @@ loot1:
                     Else
                         For j = 0 To ListBox1.Items.Count - 1
                             aa = ListBox1.Items(j).ToString
-                            gx1 = Val(Left(aa, InStr(aa, ma.ml.lnb) - 1)) - 50000
+                            gx1 = Val(Strings.Left(aa, InStr(aa, ma.ml.lnb) - 1)) - 50000
                             gy1 = Val(Mid(aa, InStr(aa, ma.ml.lnb) + 1)) - 50000
                             If gx1 >= ma.mh.CadData(i, 3) - ma.mh.SakuzuGosa And gx1 <= ma.mh.CadData(i, 3) + ma.mh.SakuzuGosa And gy1 >= ma.mh.CadData(i, 4) - ma.mh.SakuzuGosa And gy1 <= ma.mh.CadData(i, 4) + ma.mh.SakuzuGosa Then
                                 GoTo loot2
@@ -88,7 +88,7 @@ loot2:
         ' lower-floor match, whether that match is a start point or an end point.
         For j = 0 To ListBox1.Items.Count - 1
             aa = ListBox1.Items(j).ToString
-            gx1 = Val(Left(aa, InStr(aa, ma.ml.lnb) - 1)) - 50000
+            gx1 = Val(Strings.Left(aa, InStr(aa, ma.ml.lnb) - 1)) - 50000
             gy1 = Val(Mid(aa, InStr(aa, ma.ml.lnb) + 1)) - 50000
             For i = 1 To ma.mh.LineCount
                 If ma.mh.CadData(i, 8) = 1 And (ma.mh.CadData(i, 0) = 4 Or ma.mh.CadData(i, 0) = 41 Or ma.mh.CadData(i, 0) = 6) Then
@@ -133,7 +133,7 @@ loot3:
                 Else
                     For j = 0 To ListBox1.Items.Count - 1
                         aa = ListBox1.Items(j).ToString
-                        gx1 = Val(Left(aa, InStr(aa, ma.ml.lnb) - 1)) - 50000
+                        gx1 = Val(Strings.Left(aa, InStr(aa, ma.ml.lnb) - 1)) - 50000
                         gy1 = Val(Mid(aa, InStr(aa, ma.ml.lnb) + 1)) - 50000
                         If gx1 >= ma.mh.CadData(i, 1) - ma.mh.SakuzuGosa And gx1 <= ma.mh.CadData(i, 1) + ma.mh.SakuzuGosa And gy1 >= ma.mh.CadData(i, 2) - ma.mh.SakuzuGosa And gy1 <= ma.mh.CadData(i, 2) + ma.mh.SakuzuGosa Then
                             GoTo loot4
@@ -150,7 +150,7 @@ loot4:
                     Else
                         For j = 0 To ListBox1.Items.Count - 1
                             aa = ListBox1.Items(j).ToString
-                            gx1 = Val(Left(aa, InStr(aa, ma.ml.lnb) - 1)) - 50000
+                            gx1 = Val(Strings.Left(aa, InStr(aa, ma.ml.lnb) - 1)) - 50000
                             gy1 = Val(Mid(aa, InStr(aa, ma.ml.lnb) + 1)) - 50000
                             If gx1 >= ma.mh.CadData(i, 3) - ma.mh.SakuzuGosa And gx1 <= ma.mh.CadData(i, 3) + ma.mh.SakuzuGosa And gy1 >= ma.mh.CadData(i, 4) - ma.mh.SakuzuGosa And gy1 <= ma.mh.CadData(i, 4) + ma.mh.SakuzuGosa Then
                                 GoTo loot5
@@ -168,7 +168,7 @@ loot5:
         a2 = 0
         For j = 0 To ListBox1.Items.Count - 1
             aa = ListBox1.Items(j).ToString
-            gx1 = Val(Left(aa, InStr(aa, ma.ml.lnb) - 1)) - 50000
+            gx1 = Val(Strings.Left(aa, InStr(aa, ma.ml.lnb) - 1)) - 50000
             gy1 = Val(Mid(aa, InStr(aa, ma.ml.lnb) + 1)) - 50000
             For i = 1 To ma.mh.LineCount
                 If ma.mh.CadData(i, 8) = 2 And (ma.mh.CadData(i, 0) = 4 Or ma.mh.CadData(i, 0) = 41 Or ma.mh.CadData(i, 0) = 6) Then

@@ -383,7 +383,7 @@ L1:
                         toa()
                         tnz()
                     Else
-                        top()
+                        top_()
                         '壁柱表示
                         If iqi = True Then
                             tnw()

@@ -248,74 +248,74 @@ i1:
         ' first ten must each end with nko. wData(42) is cut down in place as it is read.
         KanaKanriCHK = CBool(wData(41))                                 '金物一覧管理フラグ
         If KanaKanriCHK Then
-            Kanamono(0) = Left(wData(42), InStr(wData(42), ml.nko) - 1)
+            Kanamono(0) = Strings.Left(wData(42), InStr(wData(42), ml.nko) - 1)
             wData(42) = Mid(wData(42), InStr(wData(42), ml.nko) + 1)
-            Kanamono(1) = Left(wData(42), InStr(wData(42), ml.nko) - 1)
+            Kanamono(1) = Strings.Left(wData(42), InStr(wData(42), ml.nko) - 1)
             wData(42) = Mid(wData(42), InStr(wData(42), ml.nko) + 1)
-            Kanamono(2) = Left(wData(42), InStr(wData(42), ml.nko) - 1)
+            Kanamono(2) = Strings.Left(wData(42), InStr(wData(42), ml.nko) - 1)
             wData(42) = Mid(wData(42), InStr(wData(42), ml.nko) + 1)
-            Kanamono(3) = Left(wData(42), InStr(wData(42), ml.nko) - 1)
+            Kanamono(3) = Strings.Left(wData(42), InStr(wData(42), ml.nko) - 1)
             wData(42) = Mid(wData(42), InStr(wData(42), ml.nko) + 1)
-            Kanamono(4) = Left(wData(42), InStr(wData(42), ml.nko) - 1)
+            Kanamono(4) = Strings.Left(wData(42), InStr(wData(42), ml.nko) - 1)
             wData(42) = Mid(wData(42), InStr(wData(42), ml.nko) + 1)
-            Kanamono(5) = Left(wData(42), InStr(wData(42), ml.nko) - 1)
+            Kanamono(5) = Strings.Left(wData(42), InStr(wData(42), ml.nko) - 1)
             wData(42) = Mid(wData(42), InStr(wData(42), ml.nko) + 1)
-            Kanamono(6) = Left(wData(42), InStr(wData(42), ml.nko) - 1)
+            Kanamono(6) = Strings.Left(wData(42), InStr(wData(42), ml.nko) - 1)
             wData(42) = Mid(wData(42), InStr(wData(42), ml.nko) + 1)
-            Kanamono(7) = Left(wData(42), InStr(wData(42), ml.nko) - 1)
+            Kanamono(7) = Strings.Left(wData(42), InStr(wData(42), ml.nko) - 1)
             wData(42) = Mid(wData(42), InStr(wData(42), ml.nko) + 1)
-            Kanamono(8) = Left(wData(42), InStr(wData(42), ml.nko) - 1)
+            Kanamono(8) = Strings.Left(wData(42), InStr(wData(42), ml.nko) - 1)
             wData(42) = Mid(wData(42), InStr(wData(42), ml.nko) + 1)
-            Kanamono(9) = Left(wData(42), InStr(wData(42), ml.nko) - 1)
+            Kanamono(9) = Strings.Left(wData(42), InStr(wData(42), ml.nko) - 1)
             wData(42) = Mid(wData(42), InStr(wData(42), ml.nko) + 1)
             Kanamono(10) = wData(42)
             For i = 0 To 10
                 Kanamono(i) = Trim(Kanamono(i))
             Next
         Else
-            Kanamono1(0) = Left(wData(42), InStr(wData(42), ml.nko) - 1)
+            Kanamono1(0) = Strings.Left(wData(42), InStr(wData(42), ml.nko) - 1)
             wData(42) = Mid(wData(42), InStr(wData(42), ml.nko) + 1)
-            Kanamono1(1) = Left(wData(42), InStr(wData(42), ml.nko) - 1)
+            Kanamono1(1) = Strings.Left(wData(42), InStr(wData(42), ml.nko) - 1)
             wData(42) = Mid(wData(42), InStr(wData(42), ml.nko) + 1)
-            Kanamono1(2) = Left(wData(42), InStr(wData(42), ml.nko) - 1)
+            Kanamono1(2) = Strings.Left(wData(42), InStr(wData(42), ml.nko) - 1)
             wData(42) = Mid(wData(42), InStr(wData(42), ml.nko) + 1)
-            Kanamono1(3) = Left(wData(42), InStr(wData(42), ml.nko) - 1)
+            Kanamono1(3) = Strings.Left(wData(42), InStr(wData(42), ml.nko) - 1)
             wData(42) = Mid(wData(42), InStr(wData(42), ml.nko) + 1)
-            Kanamono1(4) = Left(wData(42), InStr(wData(42), ml.nko) - 1)
+            Kanamono1(4) = Strings.Left(wData(42), InStr(wData(42), ml.nko) - 1)
             wData(42) = Mid(wData(42), InStr(wData(42), ml.nko) + 1)
-            Kanamono1(5) = Left(wData(42), InStr(wData(42), ml.nko) - 1)
+            Kanamono1(5) = Strings.Left(wData(42), InStr(wData(42), ml.nko) - 1)
             wData(42) = Mid(wData(42), InStr(wData(42), ml.nko) + 1)
-            Kanamono1(6) = Left(wData(42), InStr(wData(42), ml.nko) - 1)
+            Kanamono1(6) = Strings.Left(wData(42), InStr(wData(42), ml.nko) - 1)
             wData(42) = Mid(wData(42), InStr(wData(42), ml.nko) + 1)
-            Kanamono1(7) = Left(wData(42), InStr(wData(42), ml.nko) - 1)
+            Kanamono1(7) = Strings.Left(wData(42), InStr(wData(42), ml.nko) - 1)
             wData(42) = Mid(wData(42), InStr(wData(42), ml.nko) + 1)
-            Kanamono1(8) = Left(wData(42), InStr(wData(42), ml.nko) - 1)
+            Kanamono1(8) = Strings.Left(wData(42), InStr(wData(42), ml.nko) - 1)
             wData(42) = Mid(wData(42), InStr(wData(42), ml.nko) + 1)
-            Kanamono1(9) = Left(wData(42), InStr(wData(42), ml.nko) - 1)
+            Kanamono1(9) = Strings.Left(wData(42), InStr(wData(42), ml.nko) - 1)
             wData(42) = Mid(wData(42), InStr(wData(42), ml.nko) + 1)
             Kanamono1(10) = wData(42)
             ' wData(67) is split only when it contains nko. Otherwise KanaITIRAN(3,*) keeps its
             ' earlier contents, and row 0 is still copied from row 3 below.
             If InStr(wData(67), ml.nko) > 0 Then
-                KanaITIRAN(3, 0) = Left(wData(67), InStr(wData(67), ml.nko) - 1)
+                KanaITIRAN(3, 0) = Strings.Left(wData(67), InStr(wData(67), ml.nko) - 1)
                 wData(67) = Mid(wData(67), InStr(wData(67), ml.nko) + 1)
-                KanaITIRAN(3, 1) = Left(wData(67), InStr(wData(67), ml.nko) - 1)
+                KanaITIRAN(3, 1) = Strings.Left(wData(67), InStr(wData(67), ml.nko) - 1)
                 wData(67) = Mid(wData(67), InStr(wData(67), ml.nko) + 1)
-                KanaITIRAN(3, 2) = Left(wData(67), InStr(wData(67), ml.nko) - 1)
+                KanaITIRAN(3, 2) = Strings.Left(wData(67), InStr(wData(67), ml.nko) - 1)
                 wData(67) = Mid(wData(67), InStr(wData(67), ml.nko) + 1)
-                KanaITIRAN(3, 3) = Left(wData(67), InStr(wData(67), ml.nko) - 1)
+                KanaITIRAN(3, 3) = Strings.Left(wData(67), InStr(wData(67), ml.nko) - 1)
                 wData(67) = Mid(wData(67), InStr(wData(67), ml.nko) + 1)
-                KanaITIRAN(3, 4) = Left(wData(67), InStr(wData(67), ml.nko) - 1)
+                KanaITIRAN(3, 4) = Strings.Left(wData(67), InStr(wData(67), ml.nko) - 1)
                 wData(67) = Mid(wData(67), InStr(wData(67), ml.nko) + 1)
-                KanaITIRAN(3, 5) = Left(wData(67), InStr(wData(67), ml.nko) - 1)
+                KanaITIRAN(3, 5) = Strings.Left(wData(67), InStr(wData(67), ml.nko) - 1)
                 wData(67) = Mid(wData(67), InStr(wData(67), ml.nko) + 1)
-                KanaITIRAN(3, 6) = Left(wData(67), InStr(wData(67), ml.nko) - 1)
+                KanaITIRAN(3, 6) = Strings.Left(wData(67), InStr(wData(67), ml.nko) - 1)
                 wData(67) = Mid(wData(67), InStr(wData(67), ml.nko) + 1)
-                KanaITIRAN(3, 7) = Left(wData(67), InStr(wData(67), ml.nko) - 1)
+                KanaITIRAN(3, 7) = Strings.Left(wData(67), InStr(wData(67), ml.nko) - 1)
                 wData(67) = Mid(wData(67), InStr(wData(67), ml.nko) + 1)
-                KanaITIRAN(3, 8) = Left(wData(67), InStr(wData(67), ml.nko) - 1)
+                KanaITIRAN(3, 8) = Strings.Left(wData(67), InStr(wData(67), ml.nko) - 1)
                 wData(67) = Mid(wData(67), InStr(wData(67), ml.nko) + 1)
-                KanaITIRAN(3, 9) = Left(wData(67), InStr(wData(67), ml.nko) - 1)
+                KanaITIRAN(3, 9) = Strings.Left(wData(67), InStr(wData(67), ml.nko) - 1)
                 wData(67) = Mid(wData(67), InStr(wData(67), ml.nko) + 1)
                 KanaITIRAN(3, 10) = wData(67)
             End If
@@ -326,55 +326,55 @@ i1:
             Next
         End If
         ' Three heights separated by two nko. Val turns non-numeric text into 0.
-        UtinoriTakasa(0) = Val(Left(wData(43), InStr(wData(43), ml.nko) - 1))
+        UtinoriTakasa(0) = Val(Strings.Left(wData(43), InStr(wData(43), ml.nko) - 1))
         wData(43) = Mid(wData(43), InStr(wData(43), ml.nko) + 1)
-        UtinoriTakasa(1) = Val(Left(wData(43), InStr(wData(43), ml.nko) - 1))
+        UtinoriTakasa(1) = Val(Strings.Left(wData(43), InStr(wData(43), ml.nko) - 1))
         wData(43) = Mid(wData(43), InStr(wData(43), ml.nko) + 1)
         UtinoriTakasa(2) = Val(wData(43))
 
         ' Seven heights separated by six nko.
-        JUNTAITakasa(0) = Val(Left(wData(44), InStr(wData(44), ml.nko) - 1))
+        JUNTAITakasa(0) = Val(Strings.Left(wData(44), InStr(wData(44), ml.nko) - 1))
         wData(44) = Mid(wData(44), InStr(wData(44), ml.nko) + 1)
-        JUNTAITakasa(1) = Val(Left(wData(44), InStr(wData(44), ml.nko) - 1))
+        JUNTAITakasa(1) = Val(Strings.Left(wData(44), InStr(wData(44), ml.nko) - 1))
         wData(44) = Mid(wData(44), InStr(wData(44), ml.nko) + 1)
-        JUNTAITakasa(2) = Val(Left(wData(44), InStr(wData(44), ml.nko) - 1))
+        JUNTAITakasa(2) = Val(Strings.Left(wData(44), InStr(wData(44), ml.nko) - 1))
         wData(44) = Mid(wData(44), InStr(wData(44), ml.nko) + 1)
-        JUNTAITakasa(3) = Val(Left(wData(44), InStr(wData(44), ml.nko) - 1))
+        JUNTAITakasa(3) = Val(Strings.Left(wData(44), InStr(wData(44), ml.nko) - 1))
         wData(44) = Mid(wData(44), InStr(wData(44), ml.nko) + 1)
-        JUNTAITakasa(4) = Val(Left(wData(44), InStr(wData(44), ml.nko) - 1))
+        JUNTAITakasa(4) = Val(Strings.Left(wData(44), InStr(wData(44), ml.nko) - 1))
         wData(44) = Mid(wData(44), InStr(wData(44), ml.nko) + 1)
-        JUNTAITakasa(5) = Val(Left(wData(44), InStr(wData(44), ml.nko) - 1))
+        JUNTAITakasa(5) = Val(Strings.Left(wData(44), InStr(wData(44), ml.nko) - 1))
         wData(44) = Mid(wData(44), InStr(wData(44), ml.nko) + 1)
         JUNTAITakasa(6) = Val(wData(44))
 
         ' Six name/value pairs in one string, 12 fields and 11 separators. Only the values pass
         ' through Val.
-        MenZaiSeino(0, 0) = Left(wData(45), InStr(wData(45), ml.nko) - 1)
+        MenZaiSeino(0, 0) = Strings.Left(wData(45), InStr(wData(45), ml.nko) - 1)
         wData(45) = Mid(wData(45), InStr(wData(45), ml.nko) + 1)
-        MenZaiSeino(0, 1) = Val(Left(wData(45), InStr(wData(45), ml.nko) - 1))
-        wData(45) = Mid(wData(45), InStr(wData(45), ml.nko) + 1)
-
-        MenZaiSeino(1, 0) = Left(wData(45), InStr(wData(45), ml.nko) - 1)
-        wData(45) = Mid(wData(45), InStr(wData(45), ml.nko) + 1)
-        MenZaiSeino(1, 1) = Val(Left(wData(45), InStr(wData(45), ml.nko) - 1))
+        MenZaiSeino(0, 1) = Val(Strings.Left(wData(45), InStr(wData(45), ml.nko) - 1))
         wData(45) = Mid(wData(45), InStr(wData(45), ml.nko) + 1)
 
-        MenZaiSeino(2, 0) = Left(wData(45), InStr(wData(45), ml.nko) - 1)
+        MenZaiSeino(1, 0) = Strings.Left(wData(45), InStr(wData(45), ml.nko) - 1)
         wData(45) = Mid(wData(45), InStr(wData(45), ml.nko) + 1)
-        MenZaiSeino(2, 1) = Val(Left(wData(45), InStr(wData(45), ml.nko) - 1))
-        wData(45) = Mid(wData(45), InStr(wData(45), ml.nko) + 1)
-
-        MenZaiSeino(3, 0) = Left(wData(45), InStr(wData(45), ml.nko) - 1)
-        wData(45) = Mid(wData(45), InStr(wData(45), ml.nko) + 1)
-        MenZaiSeino(3, 1) = Val(Left(wData(45), InStr(wData(45), ml.nko) - 1))
+        MenZaiSeino(1, 1) = Val(Strings.Left(wData(45), InStr(wData(45), ml.nko) - 1))
         wData(45) = Mid(wData(45), InStr(wData(45), ml.nko) + 1)
 
-        MenZaiSeino(4, 0) = Left(wData(45), InStr(wData(45), ml.nko) - 1)
+        MenZaiSeino(2, 0) = Strings.Left(wData(45), InStr(wData(45), ml.nko) - 1)
         wData(45) = Mid(wData(45), InStr(wData(45), ml.nko) + 1)
-        MenZaiSeino(4, 1) = Val(Left(wData(45), InStr(wData(45), ml.nko) - 1))
+        MenZaiSeino(2, 1) = Val(Strings.Left(wData(45), InStr(wData(45), ml.nko) - 1))
         wData(45) = Mid(wData(45), InStr(wData(45), ml.nko) + 1)
 
-        MenZaiSeino(5, 0) = Left(wData(45), InStr(wData(45), ml.nko) - 1)
+        MenZaiSeino(3, 0) = Strings.Left(wData(45), InStr(wData(45), ml.nko) - 1)
+        wData(45) = Mid(wData(45), InStr(wData(45), ml.nko) + 1)
+        MenZaiSeino(3, 1) = Val(Strings.Left(wData(45), InStr(wData(45), ml.nko) - 1))
+        wData(45) = Mid(wData(45), InStr(wData(45), ml.nko) + 1)
+
+        MenZaiSeino(4, 0) = Strings.Left(wData(45), InStr(wData(45), ml.nko) - 1)
+        wData(45) = Mid(wData(45), InStr(wData(45), ml.nko) + 1)
+        MenZaiSeino(4, 1) = Val(Strings.Left(wData(45), InStr(wData(45), ml.nko) - 1))
+        wData(45) = Mid(wData(45), InStr(wData(45), ml.nko) + 1)
+
+        MenZaiSeino(5, 0) = Strings.Left(wData(45), InStr(wData(45), ml.nko) - 1)
         wData(45) = Mid(wData(45), InStr(wData(45), ml.nko) + 1)
         MenZaiSeino(5, 1) = Val(wData(45))
 
@@ -529,13 +529,13 @@ i1:
             If CadData(i, 0) = 3 Or CadData(i, 0) = 6 Or CadData(i, 0) = 8 Or CadData(i, 0) = 9 Then
                 For j = 1 To 2
                     If InStr(Str(CadData(i, j)), ml.kfe) > 0 Then                 '算出する
-                        If Right(Mid(Str(CadData(i, j)), InStr(Str(CadData(i, j)), ml.kfe), 2), 1) = ml.kfc Then       '算出しない
+                        If Strings.Right(Mid(Str(CadData(i, j)), InStr(Str(CadData(i, j)), ml.kfe), 2), 1) = ml.kfc Then       '算出しない
                             If CadData(i, j) > 0 Then
                                 CadData(i, j) = CadData(i, j) + 0.1           '算出しないは５ｘが０．５に変換される．逆に有る場合は+0.05になるから必ず最後が５にはならない
                             ElseIf CadData(i, j) < 0 Then
                                 CadData(i, j) = CadData(i, j) - 0.1           '算出しないは５ｘが０．５に変換される．逆に有る場合は+0.05になるから必ず最後が５にはならない
                             End If
-                        ElseIf Right(Mid(Str(CadData(i, j)), InStr(Str(CadData(i, j)), ml.kfe), 2), 1) = ml.Γ Then     '算出する
+                        ElseIf Strings.Right(Mid(Str(CadData(i, j)), InStr(Str(CadData(i, j)), ml.kfe), 2), 1) = ml.Γ Then     '算出する
                             If CadData(i, j) > 0 Then
                                 CadData(i, j) = CadData(i, j) - 0.1           '算出しないは５ｘが０．５に変換される．逆に有る場合は+0.05になるから必ず最後が５にはならない
                             ElseIf CadData(i, j) < 0 Then
@@ -547,13 +547,13 @@ i1:
             Else
                 For j = 1 To 4
                     If InStr(Str(CadData(i, j)), ml.kfe) > 0 Then                 '算出する
-                        If Right(Mid(Str(CadData(i, j)), InStr(Str(CadData(i, j)), ml.kfe), 2), 1) = ml.kfc Then       '算出しない
+                        If Strings.Right(Mid(Str(CadData(i, j)), InStr(Str(CadData(i, j)), ml.kfe), 2), 1) = ml.kfc Then       '算出しない
                             If CadData(i, j) > 0 Then
                                 CadData(i, j) = CadData(i, j) + 0.1           '算出しないは５ｘが０．５に変換される．逆に有る場合は+0.05になるから必ず最後が５にはならない
                             ElseIf CadData(i, j) < 0 Then
                                 CadData(i, j) = CadData(i, j) - 0.1           '算出しないは５ｘが０．５に変換される．逆に有る場合は+0.05になるから必ず最後が５にはならない
                             End If
-                        ElseIf Right(Mid(Str(CadData(i, j)), InStr(Str(CadData(i, j)), ml.kfe), 2), 1) = ml.Γ Then     '算出する
+                        ElseIf Strings.Right(Mid(Str(CadData(i, j)), InStr(Str(CadData(i, j)), ml.kfe), 2), 1) = ml.Γ Then     '算出する
                             If CadData(i, j) > 0 Then
                                 CadData(i, j) = CadData(i, j) - 0.1           '算出しないは５ｘが０．５に変換される．逆に有る場合は+0.05になるから必ず最後が５にはならない
                             ElseIf CadData(i, j) < 0 Then
@@ -781,11 +781,11 @@ i1:
         ' to (7) unchanged.
         If wXY(35510) <> "" Then
             YaneYukaJuryo(8) = wXY(35510)
-            YaneYukaJuryo(4) = Val(Left(YaneYukaJuryo(8), InStr(YaneYukaJuryo(8), ml.nko) - 1))
+            YaneYukaJuryo(4) = Val(Strings.Left(YaneYukaJuryo(8), InStr(YaneYukaJuryo(8), ml.nko) - 1))
             YaneYukaJuryo(8) = Mid(YaneYukaJuryo(8), InStr(YaneYukaJuryo(8), ml.nko) + 1)
-            YaneYukaJuryo(5) = Val(Left(YaneYukaJuryo(8), InStr(YaneYukaJuryo(8), ml.nko) - 1))
+            YaneYukaJuryo(5) = Val(Strings.Left(YaneYukaJuryo(8), InStr(YaneYukaJuryo(8), ml.nko) - 1))
             YaneYukaJuryo(8) = Mid(YaneYukaJuryo(8), InStr(YaneYukaJuryo(8), ml.nko) + 1)
-            YaneYukaJuryo(6) = Val(Left(YaneYukaJuryo(8), InStr(YaneYukaJuryo(8), ml.nko) - 1))
+            YaneYukaJuryo(6) = Val(Strings.Left(YaneYukaJuryo(8), InStr(YaneYukaJuryo(8), ml.nko) - 1))
             YaneYukaJuryo(7) = Val(Mid(YaneYukaJuryo(8), InStr(YaneYukaJuryo(8), ml.nko) + 1))
         End If
         ' Always turned on after a load, whatever the file holds.
@@ -1106,11 +1106,11 @@ i1:
         Text準５倍率.Text = Format(Val(MenZaiSeino(4, 1)), ml.җ)
         ' The first character picks between the first two thickness options and the last character
         ' among the other three. A later match overrides an earlier one in the same group.
-        If Left(MenZaiSeino(5, 0), 1) = ml.Γ Then Radio準６１.Checked = True              '厚：0.7
-        If Left(MenZaiSeino(5, 0), 1) = ml.Α Then Radio準６２.Checked = True              '厚：1.0
-        If Right(MenZaiSeino(5, 0), 1) = ml.Λ Then Radio準６３.Checked = True              '厚：1.2
-        If Right(MenZaiSeino(5, 0), 1) = ml.Ι Then Radio準６４.Checked = True              '厚：1.5
-        If Right(MenZaiSeino(5, 0), 1) = ml.τ Then Radio準６５.Checked = True              '厚：2.2
+        If Strings.Left(MenZaiSeino(5, 0), 1) = ml.Γ Then Radio準６１.Checked = True              '厚：0.7
+        If Strings.Left(MenZaiSeino(5, 0), 1) = ml.Α Then Radio準６２.Checked = True              '厚：1.0
+        If Strings.Right(MenZaiSeino(5, 0), 1) = ml.Λ Then Radio準６３.Checked = True              '厚：1.2
+        If Strings.Right(MenZaiSeino(5, 0), 1) = ml.Ι Then Radio準６４.Checked = True              '厚：1.5
+        If Strings.Right(MenZaiSeino(5, 0), 1) = ml.τ Then Radio準６５.Checked = True              '厚：2.2
         If Radio準６１.Checked Then
             Radio準６１.BackColor = Color.FromArgb(192, 255, 255)
             Radio準６２.BackColor = Color.FromKnownColor(KnownColor.Control)

@@ -774,7 +774,7 @@ Partial Public Class maincad
         Next
 
         If FormNameChk = False Then
-            Me.Text = ml.nps & Me.Komoku(0)
+            Me.Text = ml.nps & mh.Komoku(0)
         Else
             Me.Text = ml.nps & FileName
         End If

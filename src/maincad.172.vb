@@ -175,7 +175,7 @@ Partial Public Class maincad
             ' Only ml.nou files get a lock. The lock name is the file name with its last 4
             ' characters replaced by ml.nov.
             If (LCase(Strings.Right(OpenFileDialog1.FileName, 4)) = ml.nou) Then
-                YomikomiFileName = Strings.Left(OpenFileDialog1.FileName, Len(OpenFileDialog1.FileName) - 4)
+                YomikomiFileName = Strings.Left(OpenFileDialog1.FileName, Strings.Len(OpenFileDialog1.FileName) - 4)
                 YomikomiFileName = YomikomiFileName + ml.nov
                 ' Dir with Hidden finds the lock whether or not it is hidden.
                 sekkeiNAME = Dir(YomikomiFileName, FileAttribute.Hidden)
@@ -336,7 +336,7 @@ Partial Public Class maincad
                     End If
                 End If
             Loop
-            DATADRIVE = Strings.Left(DATADRIVE, Len(DATADRIVE) - 1)
+            DATADRIVE = Strings.Left(DATADRIVE, Strings.Len(DATADRIVE) - 1)
 
             FileName = dx
 
@@ -558,7 +558,7 @@ Label_CLOSE:
                     End If
                 End If
             Loop
-            DXFDRIVE = Strings.Left(DXFDRIVE, Len(DXFDRIVE) - 1)
+            DXFDRIVE = Strings.Left(DXFDRIVE, Strings.Len(DXFDRIVE) - 1)
         Else
             ファイルToolStripMenuItem.Enabled = True
             If KOJIFOLDACount > 0 Then

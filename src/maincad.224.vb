@@ -37,9 +37,9 @@ Partial Public Class maincad
             ' Keeps irt up to 3 characters past the start of njl. With njl at position 5, mj1 is
             ' characters 1 to 8. If njl is absent, InStr gives 0 and only the first 3 characters
             ' are kept.
-            mj1 = Left(irt, InStr(irt, ma.ml.njl) + 3)
+            mj1 = Strings.Left(irt, InStr(irt, ma.ml.njl) + 3)
             ' njm must occur in mj1. Otherwise the length is -1 and Left raises ArgumentException.
-            mj2 = Left(mj1, InStr(mj1, ma.ml.njm) - 1)
+            mj2 = Strings.Left(mj1, InStr(mj1, ma.ml.njm) - 1)
             ' Unlike mj2, this keeps the njm marker itself. njn is then put in front of it.
             mj3 = Mid(mj1, InStr(mj1, ma.ml.njm))
             mj3 = ma.ml.njn & mj3
@@ -82,7 +82,7 @@ Partial Public Class maincad
             mj1 = Mid(irt, InStr(irt, ma.ml.njl) + 4)
             ' Takes the text between that cut and the next nko, trimmed. nko must follow the cut,
             ' or Left gets -1 and raises.
-            mj2 = Trim(Left(mj1, InStr(mj1, ma.ml.nko) - 1))
+            mj2 = Trim(Strings.Left(mj1, InStr(mj1, ma.ml.nko) - 1))
             Text壁仕要素２.Text = ma.ml.nkp & mj2
 
             ' Uses the first nko in the whole of irt. Val reads only the leading number and gives
@@ -92,7 +92,7 @@ Partial Public Class maincad
         Else
             ' Keeps irt up to and including the first character of nkq. If nkq is absent, mj1 is
             ' empty, no key below matches, and element 1 stays empty.
-            mj1 = Left(irt, InStr(irt, ma.ml.nkq))
+            mj1 = Strings.Left(irt, InStr(irt, ma.ml.nkq))
 
             ' Two-level lookup: the outer key picks the group, the inner key picks the variant. In
             ' both levels the first match wins, so reordering branches changes results for entries
@@ -289,7 +289,7 @@ Partial Public Class maincad
             ' Takes the text after the first nkq up to the next nko. If nkq is absent, InStr gives
             ' 0 and this reads from the start of irt. Unlike the other branch, no prefix is added.
             mj1 = Mid(irt, InStr(irt, ma.ml.nkq) + 1)
-            mj2 = Trim(Left(mj1, InStr(mj1, ma.ml.nko) - 1))
+            mj2 = Trim(Strings.Left(mj1, InStr(mj1, ma.ml.nko) - 1))
             Text壁仕要素２.Text = mj2
 
             mj1 = Mid(irt, InStr(irt, ma.ml.nko) + 1)

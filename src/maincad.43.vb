@@ -6,7 +6,7 @@ Partial Public Class maincad
 
     Private Sub 腰垂壁削除各階ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 腰垂壁削除各階ToolStripMenuItem.Click
 
-        If MessageBox.Show(My.Resources.Resource_JP.Panel壁倍率1_Click_3, My.Resources.Resource_JP.言語399, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then Exit Sub
+        If MessageBox.Show(ml.Panel壁倍率1_Click_3, ml.kfm(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then Exit Sub
 
         If mh.LineCount = 0 Then Exit Sub
 
@@ -143,7 +143,7 @@ Partial Public Class maincad
 
     Private Sub 腰垂壁削除全階ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 腰垂壁削除全階ToolStripMenuItem.Click
 
-        If MessageBox.Show(My.Resources.Resource_JP.Panel壁倍率1_Click_3, My.Resources.Resource_JP.言語399, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then Exit Sub
+        If MessageBox.Show(ml.Panel壁倍率1_Click_3, ml.kfm(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then Exit Sub
 
         If mh.LineCount = 0 Then Exit Sub
 
@@ -281,7 +281,7 @@ Partial Public Class maincad
                 Call GamenSaihyoji()
                 ' The default button is No, so pressing Enter cancels; any answer other than No
                 ' goes ahead.
-                If MessageBox.Show(My.Resources.Resource_JP.Panel壁倍率1_Click_22, My.Resources.Resource_JP.言語399, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> Windows.Forms.DialogResult.No Then
+                If MessageBox.Show(ml.Panel壁倍率1_Click_22, ml.kfm(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> Windows.Forms.DialogResult.No Then
 
                     ' This scan starts at row 0, unlike the wall handlers.
                     For i = 0 To mh.LineCount
@@ -342,7 +342,7 @@ Partial Public Class maincad
                 Call tek()
                 Panel筋かい表.Visible = True
                 Call GamenSaihyoji()
-                If MessageBox.Show(My.Resources.Resource_JP.Panel壁倍率1_Click_23, My.Resources.Resource_JP.言語399, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> Windows.Forms.DialogResult.No Then
+                If MessageBox.Show(ml.Panel壁倍率1_Click_23, ml.kfm(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> Windows.Forms.DialogResult.No Then
 
                     For i = 0 To mh.LineCount
                         If mh.CadData(i, 0) = 4 And mh.CadData(i, 8) = mh.Kaisu Then

@@ -28,8 +28,7 @@ Partial Public Class maincad
         Dim X, MinDistans As Object
         Dim nd(200, 2) As Object
         Dim n As Integer
-        With mh
-            If .WorkSentakuSyile = 4 Then
+            If mh.WorkSentakuSyile = 4 Then
                 til()
                 Exit Sub
             End If
@@ -44,7 +43,7 @@ Partial Public Class maincad
             For n = 1 To imu
                 ' The tolerance is a square box of half-width Gosa around the picked point, not a
                 ' circle.
-                If imq - .Gosa <= imt(n, 0) And imt(n, 0) <= imq + .Gosa And imr - .Gosa <= imt(n, 1) And imt(n, 1) <= imr + .Gosa Then
+                If imq - mh.Gosa <= imt(n, 0) And imt(n, 0) <= imq + mh.Gosa And imr - mh.Gosa <= imt(n, 1) And imt(n, 1) <= imr + mh.Gosa Then
                     X = X + 1
                     nd(X, 0) = imt(n, 0)
                     nd(X, 1) = imt(n, 1)
@@ -72,7 +71,6 @@ go9:
 go1:
             Console.Beep()
             Exit Sub
-        End With
 err_:
         MessageBox.Show(ml.oze, ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Exit Sub
@@ -93,8 +91,7 @@ err_:
         bx2 = 0
         by2 = 0
         maXn = 0
-        With mh
-            If .WorkSentakuSyile = 4 Then
+            If mh.WorkSentakuSyile = 4 Then
                 tim()
                 Exit Sub
             End If
@@ -106,7 +103,7 @@ err_:
             Next n
             ' imu is reset before the branches below, so they also start from an empty list.
             imu = 0
-            If .WorkSentakuSyile = 11 And 床小屋裏床剛性入力時柱壁表示ToolStripMenuItem.Checked = False And mh.Kaisu = 1 Then
+            If mh.WorkSentakuSyile = 11 And 床小屋裏床剛性入力時柱壁表示ToolStripMenuItem.Checked = False And mh.Kaisu = 1 Then
                 tin()
                 Exit Sub
             End If
@@ -122,50 +119,50 @@ err_:
             ' In mode 20, rows 0-based in BunkatuData become 1-based in nline, and column 8 is
             ' taken from BunkatuData column 0. After them come only CadData lines of types 2, 21,
             ' 5, 51 and 500 on the current floor.
-            If .WorkSentakuSyile = 20 Then
+            If mh.WorkSentakuSyile = 20 Then
                 Dim Nn As Integer
                 Nn = 0
-                If .BunkatuCount > 0 Then
-                    For n = 1 To .BunkatuCount
+                If mh.BunkatuCount > 0 Then
+                    For n = 1 To mh.BunkatuCount
                         For i = 1 To 8
-                            nline(n, i) = .BunkatuData(n - 1, i)
+                            nline(n, i) = mh.BunkatuData(n - 1, i)
                         Next i
-                        nline(n, 8) = .BunkatuData(n - 1, 0)
+                        nline(n, 8) = mh.BunkatuData(n - 1, 0)
                     Next n
-                    maXn = .BunkatuCount
+                    maXn = mh.BunkatuCount
                 End If
-                If .LineCount > 0 Then
-                    For n = 1 To .LineCount
-                        If (.CadData(n, 0) = 2 Or .CadData(n, 0) = 21 Or .CadData(n, 0) = 5 Or .CadData(n, 0) = 51 Or .CadData(n, 0) = 500) And .CadData(n, 8) = .Kaisu Then
+                If mh.LineCount > 0 Then
+                    For n = 1 To mh.LineCount
+                        If (mh.CadData(n, 0) = 2 Or mh.CadData(n, 0) = 21 Or mh.CadData(n, 0) = 5 Or mh.CadData(n, 0) = 51 Or mh.CadData(n, 0) = 500) And mh.CadData(n, 8) = mh.Kaisu Then
                             Nn = Nn + 1
                             For i = 1 To 8
-                                nline(maXn + Nn, i) = .CadData(n, i)
+                                nline(maXn + Nn, i) = mh.CadData(n, i)
                             Next i
                         End If
                     Next n
                     maXn = maXn + Nn
                 End If
             Else
-                If .LineCount > 0 Then
-                    For n = 1 To .LineCount
+                If mh.LineCount > 0 Then
+                    For n = 1 To mh.LineCount
                         For i = 1 To 8
-                            nline(n, i) = .CadData(n, i)
+                            nline(n, i) = mh.CadData(n, i)
                         Next i
                     Next n
                 End If
                 If ina <> 0 Then
                     For n = 1 To ina
                         For i = 1 To 8
-                            nline(.LineCount + n, i) = imz(n, i)
+                            nline(mh.LineCount + n, i) = imz(n, i)
                         Next i
                     Next n
                 End If
-                maXn = .LineCount + ina
+                maXn = mh.LineCount + ina
             End If
             ' At least two lines are needed to form a pair.
             If maXn = 0 Or maXn = 1 Then Exit Sub
             For n = 1 To maXn - 1
-                If nline(n, 8) = .Kaisu Then
+                If nline(n, 8) = mh.Kaisu Then
                     If 補助線表示ToolStripMenuItem.Checked = False And nline(n, 0) = 1 Then
                     Else
                         X1 = nline(n, 1)
@@ -179,7 +176,7 @@ err_:
                         dp = X1 * Y2 - X2 * Y1
                         ' Each pair is tested once, pairing line n only with the lines after it.
                         For i = 1 To maXn - n
-                            If nline(n + i, 8) = .Kaisu Then
+                            If nline(n + i, 8) = mh.Kaisu Then
                                 If 補助線表示ToolStripMenuItem.Checked = False And nline(n + i, 0) = 1 Then
                                 Else
                                     bx1 = nline(n + i, 1)
@@ -270,20 +267,18 @@ go11:
                     End If
                 End If
             Next n
-        End With
     End Sub
 
     Private Sub til()
         Dim nn, nn1 As Integer
         On Error GoTo err_
-        With mh
             ' Takes the first ListBox5 value within tolerance that has a ListBox6 value within
             ' tolerance, in list order rather than by distance. Val reads the leading number of
             ' each item.
             For nn = 0 To ListBox5.Items.Count - 1
-                If imq - .Gosa <= Val(ListBox5.Items(nn).ToString) And Val(ListBox5.Items(nn).ToString) <= imq + .Gosa Then
+                If imq - mh.Gosa <= Val(ListBox5.Items(nn).ToString) And Val(ListBox5.Items(nn).ToString) <= imq + mh.Gosa Then
                     For nn1 = 0 To ListBox6.Items.Count - 1
-                        If imr - .Gosa <= Val(ListBox6.Items(nn1).ToString) And Val(ListBox6.Items(nn1).ToString) <= imr + .Gosa Then
+                        If imr - mh.Gosa <= Val(ListBox6.Items(nn1).ToString) And Val(ListBox6.Items(nn1).ToString) <= imr + mh.Gosa Then
                             imq = Val(ListBox5.Items(nn).ToString)
                             imr = Val(ListBox6.Items(nn1).ToString)
                             Exit Sub
@@ -293,7 +288,6 @@ go11:
             Next nn
             ' Reached only when no pair matched; the point is not moved.
             Console.Beep()
-        End With
 err_:
     End Sub
 
@@ -301,16 +295,14 @@ err_:
         Dim ban As Integer
         ListBox5.Items.Clear()
         ListBox6.Items.Clear()
-        With mh
             ' SinData is read from row 1; type 1 rows give column 1 values, type 2 rows give
             ' column 2 values.
-            For ban = 1 To .SinCount
-                If .SinData(ban, 0) = 1 Then
-                    ListBox5.Items.Add(.SinData(ban, 1))
-                ElseIf .SinData(ban, 0) = 2 Then
-                    ListBox6.Items.Add(.SinData(ban, 2))
+            For ban = 1 To mh.SinCount
+                If mh.SinData(ban, 0) = 1 Then
+                    ListBox5.Items.Add(mh.SinData(ban, 1))
+                ElseIf mh.SinData(ban, 0) = 2 Then
+                    ListBox6.Items.Add(mh.SinData(ban, 2))
                 End If
             Next ban
-        End With
     End Sub
 End Class

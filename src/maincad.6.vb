@@ -42,7 +42,7 @@ Partial Public Class maincad
         Dim BtnTop As Object
         Dim latime As Single
 
-        latime = Timer
+        latime = DateAndTime.Timer
         Dim IFRECT As Integer = 0
         Dim careq(950) As String
 
@@ -54,7 +54,7 @@ Partial Public Class maincad
         起動時刻name = DateTime.Now
         Auto_Save_Error_Chk = True
 
-        VERSION = VERSIONV7
+        mh.VERSION = VERSIONV7
         VERSIONSUB = VERSIONV7KAI
         Hostname = System.Net.Dns.GetHostName()
 

@@ -30,26 +30,25 @@ Partial Public Class maincad
         ' the fill is R 245, G 255, B 255. The pen below is 150 on all three channels, a mid grey.
         buf1 = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(245, 255, 255)))
         myPen = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(150, 150, 150)))
-        With mh
 
             ' When either count is zero nothing is drawn. VB's And evaluates both sides, so both
             ' counts are always read.
-            If .LineCount > 0 And .YukaGoseiCount > 0 Then
+            If mh.LineCount > 0 And mh.YukaGoseiCount > 0 Then
                 ' Area numbers run from 1 to YukaGoseiCount, and each pass draws at most one
                 ' polygon.
-                For i = 1 To .YukaGoseiCount
+                For i = 1 To mh.YukaGoseiCount
                     ' data is not cleared between areas, so rows above the new cnt still hold
                     ' corners of an earlier area. This is harmless only because the branches below
                     ' read rows 1 to cnt and no further.
                     cnt = 0
                     ' Every row is scanned once per area, so the work is LineCount times
                     ' YukaGoseiCount. For example, 500 rows and 20 areas make 10,000 row checks.
-                    For j = 1 To .LineCount
+                    For j = 1 To mh.LineCount
                         ' A row is a corner of area i only if column 9 equals i, column 8 equals
-                        ' the current storey .Kaisu, and column 0 equals 13. Corners are taken in
+                        ' the current storey mh.Kaisu, and column 0 equals 13. Corners are taken in
                         ' ascending j order, and that order becomes the vertex order of the
                         ' polygon. Reordering rows in CadData therefore changes the outline drawn.
-                        If .CadData(j, 9) = i And .CadData(j, 8) = .Kaisu And .CadData(j, 0) = 13 Then
+                        If mh.CadData(j, 9) = i And mh.CadData(j, 8) = mh.Kaisu And mh.CadData(j, 0) = 13 Then
                             cnt = cnt + 1
                             ' A 31st matching corner would need data(31, ...), beyond the row
                             ' bound of 30, and would throw IndexOutOfRangeException. Jumping to
@@ -64,7 +63,7 @@ Partial Public Class maincad
                                 ' "12.5abc" gives 12.5 and text with no leading number gives 0
                                 ' instead of an error. Int then drops the fraction toward negative
                                 ' infinity, so 2.7 becomes 2 and -2.5 becomes -3.
-                                data(cnt, l) = Int(Val(.CadData(j, l)))
+                                data(cnt, l) = Int(Val(mh.CadData(j, l)))
                             Next l
                         End If
                     Next j
@@ -618,7 +617,6 @@ Partial Public Class maincad
 SkipPolygon:
                 Next i
             End If
-        End With
     End Sub
 #End Region
 End Class

@@ -120,7 +120,7 @@ Partial Public Class maincad
     ''' Draws the floor below or above in a lighter gray. For the current floor it returns at once,
     ''' because tou draws that one. If no radio is checked, kA stays 0.
     ''' </summary>
-    Private Sub top()
+    Private Sub top_()
         Dim a, b As Pen 'ペン及び初期化
         a = New Pen(ColorTranslator.FromOle(RGB(178, 178, 178)))
         b = New Pen(ColorTranslator.FromOle(RGB(255, 255, 255)))

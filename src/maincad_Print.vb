@@ -72,7 +72,7 @@ Partial Public Class maincad
         iY = PTop + 40 - Size.Height / 2
         g.DrawString(drawString, drawFont, Brushes.Black, iX, iY)
 
-        drawString = "ほんせいたいおまけ耐震診断" + VERSION
+        drawString = "ほんせいたいおまけ耐震診断" + mh.VERSION
         FontSize = 10.5!
         drawFont = New System.Drawing.Font(InsatuFont, FontSize, System.Drawing.FontStyle.Regular)
         Size = g.MeasureString(drawString, drawFont, 5000, drawFormat)
