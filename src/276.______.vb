@@ -436,11 +436,11 @@ jp3:
         ' CInt raises an exception when the property named by kff cannot be converted to an
         ' integer.
         iqk = CInt(CallByName(sender, ma.ml.kff, CallType.Get))
-        ' The timer stays off while thh runs and is turned back on only when automatic saving is
+        ' The timer stays off while savefileALL runs and is turned back on only when automatic saving is
         ' enabled; HozonTime restarts from 0 either way.
         Timer2.Enabled = False
 
-        thh()
+        savefileALL()
 
         If ma.mh.JidoHozonChk = True Then
             Timer2.Enabled = True

@@ -13,6 +13,48 @@ Partial Public Class maincad
     Private filedataREAD As Boolean
     Private readtimeNOW As Date
 #End Region
+
+    ''' <summary>
+    ''' Reads the lock YomikomiFileName (host name, date, time, one to a line) into fname. A lock
+    ''' that cannot be read sets filedataREAD.
+    ''' </summary>
+    Private Sub 使用中ファイル読込()
+        Dim FN As Integer = FreeFile()
+        ReDim fname(2)
+        fname(0) = "" : fname(1) = "" : fname(2) = ""
+        Try
+            FileOpen(FN, YomikomiFileName, OpenMode.Input)
+            For i As Integer = 0 To 2
+                If EOF(FN) Then Exit For
+                fname(i) = LineInput(FN)
+            Next
+        Catch ex As Exception
+            filedataREAD = True
+        Finally
+            FileClose(FN)
+        End Try
+    End Sub
+
+    Private Sub 最終PC情報読込()
+        filedataREAD = False
+        使用中ファイル読込()
+        最終PC情報 = fname
+        読込中止Chk = filedataREAD
+    End Sub
+
+    Private Sub File_Yomikomi_Cut_CHK()
+        filedataREAD = False
+        使用中ファイル読込()
+        KanriPC = fname
+        boolream = filedataREAD
+    End Sub
+
+    Private Sub tff()
+        filedataREAD = False
+        使用中ファイル読込()
+        iqu = fname
+        iqv = filedataREAD
+    End Sub
 #Region "保存処理thebgin-@THE END"
 #Region "設計概要書の内容を保存処理 @the bgin"
     Public Sub savefileALL()
@@ -308,13 +350,13 @@ Partial Public Class maincad
             ' Same extension tests as above. Any other extension has already left through
             ' Label_END.
             If (LCase(Strings.Right(OpenFileDialog1.FileName, 4)) = ml.nou) Then
-                タブページ読込()
+                tgx()
             ElseIf (LCase(Strings.Right(OpenFileDialog1.FileName, 4)) = ml.npa) Then
-                タブページ読込XA()
+                tgy()
             ElseIf (LCase(Strings.Right(OpenFileDialog1.FileName, 3)) = ml.npb) Then
-                タブページ読込B()
+                tha()
             ElseIf (LCase(Strings.Right(OpenFileDialog1.FileName, 4)) = ml.npc) Then
-                タブページ読込B()
+                tha()
             End If
             DATADRIVE = ""
             dx = OpenFileDialog1.FileName
@@ -510,7 +552,7 @@ Label_CLOSE:
             Loop
 
             '************************
-            Call JikuDataGet()
+            Call thi()
             ' JikuHyoji 1 or 2 is handed to JIKUHYOJIGENGO. Any other value switches to back-data
             ' display and re-enables the edit, view and print menus.
             If JikuHyoji = 1 Or JikuHyoji = 2 Then

@@ -198,14 +198,14 @@ Partial Public Class maincad
         Temp = ListBox1.Items.Item(0).ToString
 
         If LCase(Microsoft.VisualBasic.Right(Temp, 4)) = ml.ORGFLENAME Then
-            Call ORGファイル読込()
+            Call tgx()
         ElseIf LCase(Microsoft.VisualBasic.Right(Temp, 4)) = ml.ORGZRFLENAME Then
-            Call ORGZRファイル読込()
+            Call tgy()
         ElseIf LCase(Microsoft.VisualBasic.Right(Temp, 3)) = ml.DATAKAKUCHO1 Then
-            Call DATAファイル読込()
+            Call tha()
 
         ElseIf LCase(Microsoft.VisualBasic.Right(Temp, 4)) = ml.DATAKAKUCHO2 Then
-            Call DATAファイル読込()
+            Call tha()
 
         End If
 

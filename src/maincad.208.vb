@@ -464,13 +464,13 @@ Partial Public Class maincad
                                 setup.Items(ma.ml.obc).Enabled = False
                             End If
 
-                            ' The two-storey ground-bearing page runs teu() first, where the
+                            ' The two-storey ground-bearing page runs AP終了チェック() first, where the
                             ' single-storey one runs tet().
-                            teu()
+                            AP終了チェック()
 
                             If Checkベタ基礎建物重量.Checked = True Then
                                 Call プリンタベタ基礎地耐力出力(e.Graphics)
-                                ' With Check布基礎概算 off, case 5 runs teu() again and prints
+                                ' With Check布基礎概算 off, case 5 runs AP終了チェック() again and prints
                                 ' プリンタベタ基礎地耐力出力 a second time, on its own page.
                                 If Check布基礎概算.Checked = False Then
                                     FlgExe = 5
@@ -499,7 +499,7 @@ Partial Public Class maincad
                                 setup.Items(ma.ml.obc).Enabled = False
                             End If
 
-                            teu()
+                            AP終了チェック()
 
                             Call プリンタベタ基礎地耐力出力(e.Graphics)
                             e.HasMorePages = False
@@ -612,7 +612,7 @@ Partial Public Class maincad
                                 setup.Items(ma.ml.obc).Enabled = False
                             End If
 
-                            teu()
+                            AP終了チェック()
 
                             If Checkベタ基礎建物重量.Checked = True Then
                                 FlgExe = 3

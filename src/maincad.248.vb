@@ -1,21 +1,6 @@
 Imports VB = Microsoft.VisualBasic
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
-    Private KikakuHDNamiKita As Object
-    Private KikakuHDNamiSitu As Object
-    Private KikakuHDNamiSo As Object
-    Private KikakuHdeNamiKita As Object
-    Private KikakuHdeNamiSitu As Object
-    Private KikakuHdeNamiSo As Object
-    Private KikakuIzeNamiKita As Object
-    Private KikakuIzeNamiSitu As Object
-    Private KikakuIzeNamiSo As Object
-    Private KikakuSDHNamiKita As Object
-    Private KikakuSDHNamiSitu As Object
-    Private KikakuSDHNamiSo As Object
-    Private KikakuWNamiKita As Object
-    Private KikakuWNamiSitu As Object
-    Private KikakuWNamiSo As Object
 
     ''' <summary>
     ''' Changing the standard rebuilds the species and grade lists from HasiraKyodo and clears every
@@ -80,11 +65,11 @@ Partial Public Class maincad
             ' This scans a fixed range of indices 0 to 380, so HasiraKyodo must hold at least 381
             ' entries. When a marker row appears more than once, the last one found is used.
             For ii = 0 To 380 'カウント
-                If HasiraKyodo(ii) = KikakuHdeNamiSitu Then
+                If HasiraKyodo(ii) = ml.KikakuHdeNamiSitu Then
                     weji = ii
-                ElseIf HasiraKyodo(ii) = KikakuHdeNamiSo Then
+                ElseIf HasiraKyodo(ii) = ml.KikakuHdeNamiSo Then
                     wejj = ii
-                ElseIf HasiraKyodo(ii) = KikakuHdeNamiKita Then
+                ElseIf HasiraKyodo(ii) = ml.KikakuHdeNamiKita Then
                     wejk = ii
                 End If
             Next
@@ -108,11 +93,11 @@ Partial Public Class maincad
         ElseIf Combo柱負担３径２階外規格3.Text = ml.KikakuIze Then
 
             For ii = 0 To 380 'カウント
-                If HasiraKyodo(ii) = KikakuIzeNamiSitu Then
+                If HasiraKyodo(ii) = ml.KikakuIzeNamiSitu Then
                     weji = ii
-                ElseIf HasiraKyodo(ii) = KikakuIzeNamiSo Then
+                ElseIf HasiraKyodo(ii) = ml.KikakuIzeNamiSo Then
                     wejj = ii
-                ElseIf HasiraKyodo(ii) = KikakuIzeNamiKita Then
+                ElseIf HasiraKyodo(ii) = ml.KikakuIzeNamiKita Then
                     wejk = ii
                 End If
             Next
@@ -130,11 +115,11 @@ Partial Public Class maincad
         ElseIf Combo柱負担３径２階外規格3.Text = ml.KikakuW Then
 
             For ii = 0 To 380 'カウント
-                If HasiraKyodo(ii) = KikakuWNamiSitu Then
+                If HasiraKyodo(ii) = ml.KikakuWNamiSitu Then
                     weji = ii
-                ElseIf HasiraKyodo(ii) = KikakuWNamiSo Then
+                ElseIf HasiraKyodo(ii) = ml.KikakuWNamiSo Then
                     wejj = ii
-                ElseIf HasiraKyodo(ii) = KikakuWNamiKita Then
+                ElseIf HasiraKyodo(ii) = ml.KikakuWNamiKita Then
                     wejk = ii
                 End If
             Next
@@ -152,11 +137,11 @@ Partial Public Class maincad
         ElseIf Combo柱負担３径２階外規格3.Text = ml.KikakuSDH Then
 
             For ii = 0 To 380 'カウント
-                If HasiraKyodo(ii) = KikakuSDHNamiSitu Then
+                If HasiraKyodo(ii) = ml.KikakuSDHNamiSitu Then
                     weji = ii
-                ElseIf HasiraKyodo(ii) = KikakuSDHNamiSo Then
+                ElseIf HasiraKyodo(ii) = ml.KikakuSDHNamiSo Then
                     wejj = ii
-                ElseIf HasiraKyodo(ii) = KikakuSDHNamiKita Then
+                ElseIf HasiraKyodo(ii) = ml.KikakuSDHNamiKita Then
                     wejk = ii
                 End If
             Next
@@ -174,11 +159,11 @@ Partial Public Class maincad
         ElseIf Combo柱負担３径２階外規格3.Text = ml.KikakuHD Then
 
             For ii = 0 To 380 'カウント
-                If HasiraKyodo(ii) = KikakuHDNamiSitu Then
+                If HasiraKyodo(ii) = ml.KikakuHDNamiSitu Then
                     weji = ii
-                ElseIf HasiraKyodo(ii) = KikakuHDNamiSo Then
+                ElseIf HasiraKyodo(ii) = ml.KikakuHDNamiSo Then
                     wejj = ii
-                ElseIf HasiraKyodo(ii) = KikakuHDNamiKita Then
+                ElseIf HasiraKyodo(ii) = ml.KikakuHDNamiKita Then
                     wejk = ii
                 End If
             Next
@@ -395,11 +380,11 @@ labelA1:
             ' Same marker scan as the outer-post handler: indices 0 to 380, the last match wins,
             ' and a marker that is not found stays at 0.
             For ii = 0 To 380 'カウント
-                If HasiraKyodo(ii) = KikakuHdeNamiSitu Then
+                If HasiraKyodo(ii) = ml.KikakuHdeNamiSitu Then
                     weji = ii
-                ElseIf HasiraKyodo(ii) = KikakuHdeNamiSo Then
+                ElseIf HasiraKyodo(ii) = ml.KikakuHdeNamiSo Then
                     wejj = ii
-                ElseIf HasiraKyodo(ii) = KikakuHdeNamiKita Then
+                ElseIf HasiraKyodo(ii) = ml.KikakuHdeNamiKita Then
                     wejk = ii
                 End If
             Next
@@ -417,11 +402,11 @@ labelA1:
         ElseIf Combo柱負担３径２階内規格1.Text = ml.KikakuIze Then
 
             For ii = 0 To 380 'カウント
-                If HasiraKyodo(ii) = KikakuIzeNamiSitu Then
+                If HasiraKyodo(ii) = ml.KikakuIzeNamiSitu Then
                     weji = ii
-                ElseIf HasiraKyodo(ii) = KikakuIzeNamiSo Then
+                ElseIf HasiraKyodo(ii) = ml.KikakuIzeNamiSo Then
                     wejj = ii
-                ElseIf HasiraKyodo(ii) = KikakuIzeNamiKita Then
+                ElseIf HasiraKyodo(ii) = ml.KikakuIzeNamiKita Then
                     wejk = ii
                 End If
             Next
@@ -439,11 +424,11 @@ labelA1:
         ElseIf Combo柱負担３径２階内規格1.Text = ml.KikakuW Then
 
             For ii = 0 To 380 'カウント
-                If HasiraKyodo(ii) = KikakuWNamiSitu Then
+                If HasiraKyodo(ii) = ml.KikakuWNamiSitu Then
                     weji = ii
-                ElseIf HasiraKyodo(ii) = KikakuWNamiSo Then
+                ElseIf HasiraKyodo(ii) = ml.KikakuWNamiSo Then
                     wejj = ii
-                ElseIf HasiraKyodo(ii) = KikakuWNamiKita Then
+                ElseIf HasiraKyodo(ii) = ml.KikakuWNamiKita Then
                     wejk = ii
                 End If
             Next
@@ -461,11 +446,11 @@ labelA1:
         ElseIf Combo柱負担３径２階内規格1.Text = ml.KikakuSDH Then
 
             For ii = 0 To 380 'カウント
-                If HasiraKyodo(ii) = KikakuSDHNamiSitu Then
+                If HasiraKyodo(ii) = ml.KikakuSDHNamiSitu Then
                     weji = ii
-                ElseIf HasiraKyodo(ii) = KikakuSDHNamiSo Then
+                ElseIf HasiraKyodo(ii) = ml.KikakuSDHNamiSo Then
                     wejj = ii
-                ElseIf HasiraKyodo(ii) = KikakuSDHNamiKita Then
+                ElseIf HasiraKyodo(ii) = ml.KikakuSDHNamiKita Then
                     wejk = ii
                 End If
             Next
@@ -483,11 +468,11 @@ labelA1:
         ElseIf Combo柱負担３径２階内規格1.Text = ml.KikakuHD Then
 
             For ii = 0 To 380 'カウント
-                If HasiraKyodo(ii) = KikakuHDNamiSitu Then
+                If HasiraKyodo(ii) = ml.KikakuHDNamiSitu Then
                     weji = ii
-                ElseIf HasiraKyodo(ii) = KikakuHDNamiSo Then
+                ElseIf HasiraKyodo(ii) = ml.KikakuHDNamiSo Then
                     wejj = ii
-                ElseIf HasiraKyodo(ii) = KikakuHDNamiKita Then
+                ElseIf HasiraKyodo(ii) = ml.KikakuHDNamiKita Then
                     wejk = ii
                 End If
             Next

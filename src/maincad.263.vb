@@ -1,10 +1,5 @@
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
-    Private r370 As Object
-    Private r373 As Object
-    Private r388 As Object
-    Private r357 As Object
-    Private r358 As Object
 
     ''' <summary>
     ''' Reduces bracing-wall multipliers for walls on storeys taller than 3200 mm. For each
@@ -469,19 +464,19 @@ j0c:
                                 mh.KabeTeigen1(mh.KabeTeigen1Count, 2) = Val(mh.CadData(ii, 3)) / 1000
                             End If
                         End If
-                        mh.KabeTeigen1(mh.KabeTeigen1Count, 3) = r358
+                        mh.KabeTeigen1(mh.KabeTeigen1Count, 3) = ml.r358
                         ' Endpoint x values equal within SakuzuGosa mark one direction, with
                         ' the length taken from the y span. Equal y values mark the other
                         ' direction, with the length from the x span. Anything else is treated
                         ' as diagonal.
                         If mh.CadData(ii, 1) >= mh.CadData(ii, 3) - mh.SakuzuGosa And mh.CadData(ii, 1) <= mh.CadData(ii, 3) + mh.SakuzuGosa Then
-                            mh.KabeTeigen1(mh.KabeTeigen1Count, 4) = r370
+                            mh.KabeTeigen1(mh.KabeTeigen1Count, 4) = ml.r370
                             mh.KabeTeigen1(mh.KabeTeigen1Count, 6) = Fix((Math.Abs(mh.CadData(ii, 4) - mh.CadData(ii, 2)) + 0.01)) / 1000
                         ElseIf mh.CadData(ii, 2) >= mh.CadData(ii, 4) - mh.SakuzuGosa And mh.CadData(ii, 2) <= mh.CadData(ii, 4) + mh.SakuzuGosa Then
-                            mh.KabeTeigen1(mh.KabeTeigen1Count, 4) = r388
+                            mh.KabeTeigen1(mh.KabeTeigen1Count, 4) = ml.r388
                             mh.KabeTeigen1(mh.KabeTeigen1Count, 6) = Fix((Math.Abs(mh.CadData(ii, 3) - mh.CadData(ii, 1)) + 0.01)) / 1000
                         Else
-                            mh.KabeTeigen1(mh.KabeTeigen1Count, 4) = r373
+                            mh.KabeTeigen1(mh.KabeTeigen1Count, 4) = ml.r373
                             mh.KabeTeigen1(mh.KabeTeigen1Count, 6) = mh.SumSyahen / 1000
                         End If
                         mh.KabeTeigen1(mh.KabeTeigen1Count, 5) = kabeMei
@@ -551,13 +546,13 @@ j0c:
                                 mh.KabeTeigen2(mh.KabeTeigen2Count, 2) = Val(mh.CadData(ii, 3)) / 1000
                             End If
                         End If
-                        mh.KabeTeigen2(mh.KabeTeigen2Count, 3) = r357
+                        mh.KabeTeigen2(mh.KabeTeigen2Count, 3) = ml.r357
                         If mh.CadData(ii, 1) >= mh.CadData(ii, 3) - mh.SakuzuGosa And mh.CadData(ii, 1) <= mh.CadData(ii, 3) + mh.SakuzuGosa Then
-                            mh.KabeTeigen2(mh.KabeTeigen2Count, 4) = r370
+                            mh.KabeTeigen2(mh.KabeTeigen2Count, 4) = ml.r370
                         ElseIf mh.CadData(ii, 2) >= mh.CadData(ii, 4) - mh.SakuzuGosa And mh.CadData(ii, 2) <= mh.CadData(ii, 4) + mh.SakuzuGosa Then
-                            mh.KabeTeigen2(mh.KabeTeigen2Count, 4) = r388
+                            mh.KabeTeigen2(mh.KabeTeigen2Count, 4) = ml.r388
                         Else
-                            mh.KabeTeigen2(mh.KabeTeigen2Count, 4) = r373
+                            mh.KabeTeigen2(mh.KabeTeigen2Count, 4) = ml.r373
                         End If
                         mh.KabeTeigen2(mh.KabeTeigen2Count, 5) = kabeMei
                         mh.KabeTeigen2(mh.KabeTeigen2Count, 6) = mh.SumSyahen / 1000
@@ -1037,15 +1032,15 @@ j2:
                                 mh.KabeTeigen1(mh.KabeTeigen1Count, 2) = Val(mh.CadData(ii, 3)) / 1000
                             End If
                         End If
-                        mh.KabeTeigen1(mh.KabeTeigen1Count, 3) = r358
+                        mh.KabeTeigen1(mh.KabeTeigen1Count, 3) = ml.r358
                         If mh.CadData(ii, 1) >= mh.CadData(ii, 3) - mh.SakuzuGosa And mh.CadData(ii, 1) <= mh.CadData(ii, 3) + mh.SakuzuGosa Then
-                            mh.KabeTeigen1(mh.KabeTeigen1Count, 4) = r370
+                            mh.KabeTeigen1(mh.KabeTeigen1Count, 4) = ml.r370
                             mh.KabeTeigen1(mh.KabeTeigen1Count, 6) = Fix((Math.Abs(mh.CadData(ii, 4) - mh.CadData(ii, 2)) + 0.01)) / 1000
                         ElseIf mh.CadData(ii, 2) >= mh.CadData(ii, 4) - mh.SakuzuGosa And mh.CadData(ii, 2) <= mh.CadData(ii, 4) + mh.SakuzuGosa Then
-                            mh.KabeTeigen1(mh.KabeTeigen1Count, 4) = r388
+                            mh.KabeTeigen1(mh.KabeTeigen1Count, 4) = ml.r388
                             mh.KabeTeigen1(mh.KabeTeigen1Count, 6) = Fix((Math.Abs(mh.CadData(ii, 3) - mh.CadData(ii, 1)) + 0.01)) / 1000
                         Else
-                            mh.KabeTeigen1(mh.KabeTeigen1Count, 4) = r373
+                            mh.KabeTeigen1(mh.KabeTeigen1Count, 4) = ml.r373
                             mh.KabeTeigen1(mh.KabeTeigen1Count, 6) = mh.SumSyahen / 1000
                         End If
                         ' Rows for walls outside KabeYoso only fill the odd columns. The even
@@ -1079,13 +1074,13 @@ j2:
                                 mh.KabeTeigen2(mh.KabeTeigen2Count, 2) = Val(mh.CadData(ii, 3)) / 1000
                             End If
                         End If
-                        mh.KabeTeigen2(mh.KabeTeigen2Count, 3) = r357
+                        mh.KabeTeigen2(mh.KabeTeigen2Count, 3) = ml.r357
                         If mh.CadData(ii, 1) >= mh.CadData(ii, 3) - mh.SakuzuGosa And mh.CadData(ii, 1) <= mh.CadData(ii, 3) + mh.SakuzuGosa Then
-                            mh.KabeTeigen2(mh.KabeTeigen2Count, 4) = r370
+                            mh.KabeTeigen2(mh.KabeTeigen2Count, 4) = ml.r370
                         ElseIf mh.CadData(ii, 2) >= mh.CadData(ii, 4) - mh.SakuzuGosa And mh.CadData(ii, 2) <= mh.CadData(ii, 4) + mh.SakuzuGosa Then
-                            mh.KabeTeigen2(mh.KabeTeigen2Count, 4) = r388
+                            mh.KabeTeigen2(mh.KabeTeigen2Count, 4) = ml.r388
                         Else
-                            mh.KabeTeigen2(mh.KabeTeigen2Count, 4) = r373
+                            mh.KabeTeigen2(mh.KabeTeigen2Count, 4) = ml.r373
                         End If
                         kabeMei = ml.r363 & Format(Val(mh.CadData(ii, 9)), ml.ue81)
                         mh.KabeTeigen2(mh.KabeTeigen2Count, 5) = kabeMei

@@ -5,17 +5,8 @@ Partial Public Class maincad
     Inherits System.Windows.Forms.Form
     Private ロックNUM As String
     Private ロックNUM2 As String
-    Private KanriPC(0) As String
-    Private SAISHINGENKAI As Integer
-    Private TOKUTEIBAI2 As Integer
-    Private DUMPVER1 As Object
-    Private KIHONMAGVIEW As Integer
-    Private M21FONT As Object
-    Private REPPO1FONT As Object
-    Private VERSIONV7 As Object
-    Private VERSIONV7KAI As Object
-    Private 樹種スパムウッド As Object
-    Private 樹種ビバ As Object
+    Private KanriPC() As String
+    Private boolream As Boolean
 
 
     Private Sub maincad_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -23,7 +14,6 @@ Partial Public Class maincad
         Dim ドロップフラグ As Boolean
         Dim 起動日時name As Date
         Dim HenkoAriChk As Boolean
-        Dim boolream As Boolean
         Dim Auto_Save_Error_Chk As Boolean
         Dim DropFolderName As String
         Dim Saisyo1Flag As Boolean
@@ -54,8 +44,8 @@ Partial Public Class maincad
         起動時刻name = DateTime.Now
         Auto_Save_Error_Chk = True
 
-        mh.VERSION = VERSIONV7
-        VERSIONSUB = VERSIONV7KAI
+        mh.VERSION = ml.VERSIONV7
+        VERSIONSUB = ml.VERSIONV7KAI
         Hostname = System.Net.Dns.GetHostName()
 
         ' Bounds covers the full screen, taskbar area included.
@@ -497,7 +487,7 @@ NETROCK:
         Next
 
         Call SET_地域グループ()
-        Call Set_PLDefault()
+        Call toj()
 
         ' Falls back to KihonFolder; the warning appears only when a path was actually configured.
         If System.IO.Directory.Exists(DATADRIVE) = True Then
@@ -527,36 +517,36 @@ NETROCK:
         End If
 
         List室名一覧.Items.Clear()
-        Call Set_基本設計条件()
-        Call Set_リスト()
+        Call Kekka_ssk_Setu()
+        Call SitumeisyouHyouzi()
 
         ' i is reused as a flag set to 1 when either fixed entry had to be added, which triggers
         ' rewriting the list file.
         i = 0
-        linknumber = List室名一覧.FindStringExact(SAISHINGENKAI)
+        linknumber = List室名一覧.FindStringExact(ml.SAISHINGENKAI)
         If linknumber = -1 Then
-            List室名一覧.Items.Add(SAISHINGENKAI)
+            List室名一覧.Items.Add(ml.SAISHINGENKAI)
             i = 1
         End If
-        linknumber = List室名一覧.FindStringExact(TOKUTEIBAI2)
+        linknumber = List室名一覧.FindStringExact(ml.TOKUTEIBAI2)
         If linknumber = -1 Then
-            List室名一覧.Items.Add(TOKUTEIBAI2)
+            List室名一覧.Items.Add(ml.TOKUTEIBAI2)
             i = 1
         End If
 
         If i = 1 Then
             If FozonHenkoChk2 Then
-                If Dir(KihonFolder & ml.M21ENGMOJI, FileAttribute.Normal) <> "" Then
-                    System.IO.File.Delete(KihonFolder & ml.M21ENGMOJI)
+                If Dir(KihonFolder & ml.ұ, FileAttribute.Normal) <> "" Then
+                    System.IO.File.Delete(KihonFolder & ml.ұ)
                 End If
             Else
                 ' Kill raises when the file is missing, and On Error Resume Next passes over it.
-                Kill(KihonFolder & ml.M21ENGMOJI)
+                Kill(KihonFolder & ml.ұ)
             End If
 
             Dim n As Integer
             FF = FreeFile()
-            FileOpen(FF, KihonFolder & ml.M21ENGMOJI, OpenMode.Output)
+            FileOpen(FF, KihonFolder & ml.ұ, OpenMode.Output)
             ' Writing starts at index 1, so item 0 is not saved.
             For n = 1 To List室名一覧.Items.Count - 1
                 PrintLine(FF, List室名一覧.Items(n).ToString)
@@ -985,19 +975,19 @@ BREAKLINE:
             FileNew()
             ドロップフラグ = False
 
-            ' The last four characters are lowered before the compare, so DUMPVER1 must be held in
+            ' The last four characters are lowered before the compare, so ml.nou must be held in
             ' lower case and be four characters long to match.
-            If LCase(Microsoft.VisualBasic.Right(DropFileName, 4)) = DUMPVER1 Then
+            If LCase(Microsoft.VisualBasic.Right(DropFileName, 4)) = ml.nou Then
 
                 YomikomiName = DropFileName
 
-                ' Strips one leading segment per ninki found. A path that still has a separator
+                ' Strips one leading segment per ml.npe found. A path that still has a separator
                 ' after 11 strips is refused with SEB_MSG88, so only paths with at most 10
                 ' separators reach NOTMULTY.
                 For i = 1 To 11
 
-                    If InStr(YomikomiName, ml.ninki, CompareMethod.Binary) > 0 Then
-                        k = InStr(YomikomiName, ml.ninki, CompareMethod.Binary)
+                    If InStr(YomikomiName, ml.npe, CompareMethod.Binary) > 0 Then
+                        k = InStr(YomikomiName, ml.npe, CompareMethod.Binary)
                         YomikomiName = Mid(YomikomiName, k + 1)
                     Else
                         GoTo NOTMULTY
@@ -1010,11 +1000,11 @@ BREAKLINE:
                 GoTo DONE
 
 NOTMULTY:
-                ' The companion name replaces the last four characters with DUMPVER2. Dir with the
+                ' The companion name replaces the last four characters with ml.nov. Dir with the
                 ' Hidden attribute also finds the hidden file written below.
                 YomikomiFileName = Microsoft.VisualBasic.Left(DropFileName, Len(DropFileName) - 4)
 
-                YomikomiFileName = YomikomiFileName & ml.DUMPVER2
+                YomikomiFileName = YomikomiFileName & ml.nov
 
                 YomikomiName = Dir(YomikomiFileName, FileAttribute.Hidden)
 
@@ -1102,7 +1092,7 @@ TAIKENBAN:
                 ' edited.
                 Timer2.Enabled = False
                 FileChk = 1
-                Call FileYomikomi_FROM_MAIN()
+                Call tgx()
 
                 If JidoHozonChk Then
                     Timer2.Enabled = True
@@ -1114,19 +1104,19 @@ TAIKENBAN:
 
             End If
 
-            ' Splits the path at each ninki into folder and file name, keeping up to 11 folder
+            ' Splits the path at each ml.npe into folder and file name, keeping up to 11 folder
             ' segments. Dropping one character at the end removes the trailing separator, which
-            ' holds only while ninki is one character long.
+            ' holds only while ml.npe is one character long.
             buf2 = ""
             DATADRIVE = ""
             buf2 = DropFileName
             RirekiName = DropFileName
 
             For i = 0 To 10
-                If InStr(buf2, ml.ninki, CompareMethod.Binary) > 0 Then
+                If InStr(buf2, ml.npe, CompareMethod.Binary) > 0 Then
 
-                    DATADRIVE = DATADRIVE & Microsoft.VisualBasic.Left(buf2, InStr(buf2, ml.ninki, CompareMethod.Binary))
-                    buf2 = Mid(buf2, InStr(buf2, ml.ninki, CompareMethod.Binary) + 1)
+                    DATADRIVE = DATADRIVE & Microsoft.VisualBasic.Left(buf2, InStr(buf2, ml.npe, CompareMethod.Binary))
+                    buf2 = Mid(buf2, InStr(buf2, ml.npe, CompareMethod.Binary) + 1)
 
                 Else
                     Exit For
@@ -1204,7 +1194,7 @@ DONE:
         End If
 
         ' AppActivate raises when no window has that title, and the error is passed over.
-        AppActivate(KIHONMAGVIEW)
+        AppActivate(ml.KIHONMAGVIEW)
 
         ' Depends on iiy created earlier in this method.
         iiy.ChangeTabPageVisible(7, False)
@@ -1240,9 +1230,9 @@ DONE:
             ' keeps its last position.
             For i = 0 To 380
 
-                If HasiraKyodo(i) = 樹種ビバ Then
+                If HasiraKyodo(i) = ml.樹種ビバ Then
                     i1 = i
-                ElseIf HasiraKyodo(i) = 樹種スパムウッド Then
+                ElseIf HasiraKyodo(i) = ml.樹種スパムウッド Then
                     i2 = i
                 End If
 
@@ -1291,7 +1281,7 @@ LINEEND:
             ' k marks M21FONT and j marks REPPO1FONT. The order they appear in does not matter,
             ' and a warning follows for each one not found.
             For i = 0 To ListBox1.Items.Count - 1
-                If ListBox1.Items(i).ToString = M21FONT Then
+                If ListBox1.Items(i).ToString = ml.M21FONT Then
                     k = 1
                     If j = 1 Then
 
@@ -1302,7 +1292,7 @@ LINEEND:
 
                 End If
 
-                If ListBox1.Items(i).ToString = REPPO1FONT Then
+                If ListBox1.Items(i).ToString = ml.REPPO1FONT Then
                     j = 1
                     If k = 1 Then
 
