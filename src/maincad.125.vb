@@ -1097,4 +1097,69 @@ Partial Public Class maincad
             End If
         Next
     End Sub
+    ''' <summary>
+    ''' Crossing points of the part outline s1x/s1y(0..3) with the strip line picked by Yax: 1-3
+    ''' x = Quarter1, 11-13 x = Quarter3, 21-23 y = Quarter1, 31-33 y = Quarter3.
+    ''' </summary>
+    Private Sub SupByYax()
+        If (Yax Mod 20) > 10 Then
+            tCross(s1x, s1y, Yax < 20, Quarter3, True)
+        Else
+            tCross(s1x, s1y, Yax < 20, Quarter1, False)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The same for CalcSideEndArea: outline CornerX/CornerY(0..3), line picked by CrossPattern
+    ''' with QuarterLow and QuarterHigh.
+    ''' </summary>
+    Private Sub CalcCrossPoints()
+        If (CrossPattern Mod 20) > 10 Then
+            tCross(CornerX, CornerY, CrossPattern < 20, QuarterHigh, True)
+        Else
+            tCross(CornerX, CornerY, CrossPattern < 20, QuarterLow, False)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Puts into CrossX/CrossY(0..1) where the closed outline px/py(0..3) crosses the line x = q
+    ''' (onX) or y = q. The kept corners are those below q, or above q when high. The callers list
+    ''' the kept corners in ring order from below and against it from above, and close the ring
+    ''' through point 1, those corners and point 0, so point 1 lies on the edge next to the first
+    ''' corner listed and point 0 on the edge next to the last.
+    ''' </summary>
+    Private Sub tCross(ByVal px() As Single, ByVal py() As Single, ByVal onX As Boolean, ByVal q As Single, ByVal high As Boolean)
+        Dim a, b As Integer
+        Dim ina, inb As Boolean
+        Dim ca, cb As Single
+        Dim t As Single
+        For a = 0 To 3
+            b = (a + 1) Mod 4
+            If onX Then
+                ca = px(a) : cb = px(b)
+            Else
+                ca = py(a) : cb = py(b)
+            End If
+            If high Then
+                ina = ca > q : inb = cb > q
+            Else
+                ina = ca < q : inb = cb < q
+            End If
+            If ina <> inb And ca <> cb Then
+                t = (q - ca) / (cb - ca)
+                ' From below, the edge leaving the kept corners gives point 0 and the one entering
+                ' them point 1; from above the other way round.
+                Dim k As Integer
+                If ina Xor high Then k = 0 Else k = 1
+                If onX Then
+                    CrossX(k) = q
+                    CrossY(k) = py(a) + t * (py(b) - py(a))
+                Else
+                    CrossX(k) = px(a) + t * (px(b) - px(a))
+                    CrossY(k) = q
+                End If
+            End If
+        Next
+    End Sub
+
 End Class

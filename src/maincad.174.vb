@@ -857,4 +857,30 @@ Partial Public Class maincad
 ErrorPart:
 
     End Sub
+    ''' <summary>
+    ''' Opens a text record on iqa (DXFMojiStart); the caller writes position, height and text next.
+    ''' </summary>
+    Private Sub tkq()
+        DxfFileNo = iqa
+        DXFMojiStart()
+    End Sub
+
+    ''' <summary>
+    ''' Closes the text record opened by tkq (DXFMojiEnd).
+    ''' </summary>
+    Private Sub tkr()
+        DxfFileNo = iqa
+        DXFMojiEnd()
+    End Sub
+
+    ''' <summary>
+    ''' Divider: a horizontal line at ikw across the sheet from ikv (DXFWakuLine1).
+    ''' </summary>
+    Private Sub tks()
+        DxfFileNo = iqa
+        WakuX = ikv
+        WakuY = ikw
+        DXFWakuLine1()
+    End Sub
+
 End Class
