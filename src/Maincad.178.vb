@@ -61,11 +61,11 @@ Partial Public Class maincad
                         ' also stored on mainform, so it stays set after this method returns.
                         If ma.mh.SitumeiHyoji = 1 Then GoTo skip12
                         PrintLine(DxfFileNo, ml.mojiPoint2)  ''  柱符号出力
-                        PrintLine(DxfFileNo, ml.mojiZahyouxy2)
+                        PrintLine(DxfFileNo, ml.oio)
                         PrintLine(DxfFileNo, ml.mojiHeight2)
-                        PrintLine(DxfFileNo, ml.mojiAngle2) ''０角度
+                        PrintLine(DxfFileNo, ml.oir) ''０角度
                         PrintLine(DxfFileNo, ml.mojiText2)     '' code
-                        PrintLine(DxfFileNo, ml.mojiLayer2) ''ＸＹ
+                        PrintLine(DxfFileNo, ml.oif) ''ＸＹ
 
                         ' The label's X is the average of the first three outline points, shifted
                         ' by the drawing's X origin DxfWidthX(0), then moved left by half the text
@@ -73,7 +73,7 @@ Partial Public Class maincad
                         ' points 1000, 2000 and 3000, origin 500 and "C1": 2000 - 500 - 200 =
                         ' 1300.
                         PrintLine(DxfFileNo, (((JYOU(0) + JYOU(1) + JYOU(2)) / 3 - ma.mh.DxfWidthX(0)) - (Len(MY_STR) * 200 / 2))) ''  c文字中心を柱頭位置にする
-                        PrintLine(DxfFileNo, ml.mojiZahyouy2)
+                        PrintLine(DxfFileNo, ml.oig)
 
                         ' The Y centre uses the same three-point average less the origin
                         ' DxfWidthY(0), lowered by a fixed 125 units.
@@ -97,7 +97,7 @@ Partial Public Class maincad
                         PrintLine(DxfFileNo, ml.mojiCodeEND)  '' 出力ANG
 
                         PrintLine(DxfFileNo, ml.scalecode)
-                        PrintLine(DxfFileNo, ml.dxfENDS)  '' 出力ANG
+                        PrintLine(DxfFileNo, ml.oiv)  '' 出力ANG
                     End If
 skip12:
                 End If
@@ -114,9 +114,9 @@ END1:
     Private Sub DXFMojiStart()
 
         PrintLine(DxfFileNo, ml.mojiPoint2)
-        PrintLine(DxfFileNo, ml.mojiZahyouxy2)
+        PrintLine(DxfFileNo, ml.oio)
         PrintLine(DxfFileNo, ml.mojiHeight1)
-        PrintLine(DxfFileNo, ml.mojiAngle2)
+        PrintLine(DxfFileNo, ml.oir)
         PrintLine(DxfFileNo, ml.mojiText2)
 
     End Sub
@@ -132,7 +132,7 @@ END1:
         End If
         PrintLine(DxfFileNo, ml.mojiCodeEND)
         PrintLine(DxfFileNo, ml.scalecode)
-        PrintLine(DxfFileNo, ml.dxfENDS)
+        PrintLine(DxfFileNo, ml.oiv)
 
     End Sub
 
@@ -141,66 +141,66 @@ END1:
     ''' </summary>
     Private Sub DXFWakuLine1()
 
-        PrintLine(DxfFileNo, ml.lineStart)
-        PrintLine(DxfFileNo, ml.mojiZahyouxy2)
-        PrintLine(DxfFileNo, ml.lineName)
-        PrintLine(DxfFileNo, ml.lineCode1)
-        PrintLine(DxfFileNo, ml.lineCode2)
-        PrintLine(DxfFileNo, ml.mojiAngle2)
-        PrintLine(DxfFileNo, ml.lineType1)
-        PrintLine(DxfFileNo, ml.mojiLayer2)
+        PrintLine(DxfFileNo, ml.oin)
+        PrintLine(DxfFileNo, ml.oio)
+        PrintLine(DxfFileNo, ml.kux)
+        PrintLine(DxfFileNo, ml.oip)
+        PrintLine(DxfFileNo, ml.oiq)
+        PrintLine(DxfFileNo, ml.oir)
+        PrintLine(DxfFileNo, ml.ois)
+        PrintLine(DxfFileNo, ml.oif)
         PrintLine(DxfFileNo, WakuX)
-        PrintLine(DxfFileNo, ml.mojiZahyouy2)
+        PrintLine(DxfFileNo, ml.oig)
         PrintLine(DxfFileNo, WakuY)
-        PrintLine(DxfFileNo, ml.lineZahyoux2)
+        PrintLine(DxfFileNo, ml.oit)
         PrintLine(DxfFileNo, WakuX + 18100)
-        PrintLine(DxfFileNo, ml.lineZahyouy2)
+        PrintLine(DxfFileNo, ml.oiu)
         PrintLine(DxfFileNo, WakuY)
-        PrintLine(DxfFileNo, ml.dxfENDS)
+        PrintLine(DxfFileNo, ml.oiv)
 
     End Sub
 
     Private Sub DXFWakuLine2()
 
-        PrintLine(DxfFileNo, ml.lineStart)
-        PrintLine(DxfFileNo, ml.mojiZahyouxy2)
-        PrintLine(DxfFileNo, ml.lineName)
-        PrintLine(DxfFileNo, ml.lineCode1)
-        PrintLine(DxfFileNo, ml.lineCode2)
-        PrintLine(DxfFileNo, ml.mojiAngle2)
-        PrintLine(DxfFileNo, ml.lineType1)
-        PrintLine(DxfFileNo, ml.mojiLayer2)
+        PrintLine(DxfFileNo, ml.oin)
+        PrintLine(DxfFileNo, ml.oio)
+        PrintLine(DxfFileNo, ml.kux)
+        PrintLine(DxfFileNo, ml.oip)
+        PrintLine(DxfFileNo, ml.oiq)
+        PrintLine(DxfFileNo, ml.oir)
+        PrintLine(DxfFileNo, ml.ois)
+        PrintLine(DxfFileNo, ml.oif)
         ' Same as DXFWakuLine1, but the line starts 3500 units to the right.
         PrintLine(DxfFileNo, WakuX + 3500)
-        PrintLine(DxfFileNo, ml.mojiZahyouy2)
+        PrintLine(DxfFileNo, ml.oig)
         PrintLine(DxfFileNo, WakuY)
-        PrintLine(DxfFileNo, ml.lineZahyoux2)
+        PrintLine(DxfFileNo, ml.oit)
         PrintLine(DxfFileNo, WakuX + 18100)
-        PrintLine(DxfFileNo, ml.lineZahyouy2)
+        PrintLine(DxfFileNo, ml.oiu)
         PrintLine(DxfFileNo, WakuY)
-        PrintLine(DxfFileNo, ml.dxfENDS)
+        PrintLine(DxfFileNo, ml.oiv)
 
     End Sub
 
     Private Sub DXFWakuLine3()
 
-        PrintLine(DxfFileNo, ml.lineStart)
-        PrintLine(DxfFileNo, ml.mojiZahyouxy2)
-        PrintLine(DxfFileNo, ml.lineName)
-        PrintLine(DxfFileNo, ml.lineCode1)
-        PrintLine(DxfFileNo, ml.lineCode2)
-        PrintLine(DxfFileNo, ml.mojiAngle2)
+        PrintLine(DxfFileNo, ml.oin)
+        PrintLine(DxfFileNo, ml.oio)
+        PrintLine(DxfFileNo, ml.kux)
+        PrintLine(DxfFileNo, ml.oip)
+        PrintLine(DxfFileNo, ml.oiq)
+        PrintLine(DxfFileNo, ml.oir)
         ' Same span as DXFWakuLine1, drawn with line type 2.
-        PrintLine(DxfFileNo, ml.lineType2)
-        PrintLine(DxfFileNo, ml.mojiLayer2)
+        PrintLine(DxfFileNo, ml.oiw)
+        PrintLine(DxfFileNo, ml.oif)
         PrintLine(DxfFileNo, WakuX)
-        PrintLine(DxfFileNo, ml.mojiZahyouy2)
+        PrintLine(DxfFileNo, ml.oig)
         PrintLine(DxfFileNo, WakuY)
-        PrintLine(DxfFileNo, ml.lineZahyoux2)
+        PrintLine(DxfFileNo, ml.oit)
         PrintLine(DxfFileNo, WakuX + 18100)
-        PrintLine(DxfFileNo, ml.lineZahyouy2)
+        PrintLine(DxfFileNo, ml.oiu)
         PrintLine(DxfFileNo, WakuY)
-        PrintLine(DxfFileNo, ml.dxfENDS)
+        PrintLine(DxfFileNo, ml.oiv)
 
     End Sub
 
@@ -210,56 +210,56 @@ END1:
     ''' </summary>
     Private Sub DXFWakuBox()
 
-        PrintLine(DxfFileNo, ml.lineStart)
-        PrintLine(DxfFileNo, ml.mojiZahyouxy2)
-        PrintLine(DxfFileNo, ml.lineName)
-        PrintLine(DxfFileNo, ml.lineCode1)
-        PrintLine(DxfFileNo, ml.lineCode2)
-        PrintLine(DxfFileNo, ml.mojiAngle2)
-        PrintLine(DxfFileNo, ml.lineType1)
-        PrintLine(DxfFileNo, ml.mojiLayer2)
+        PrintLine(DxfFileNo, ml.oin)
+        PrintLine(DxfFileNo, ml.oio)
+        PrintLine(DxfFileNo, ml.kux)
+        PrintLine(DxfFileNo, ml.oip)
+        PrintLine(DxfFileNo, ml.oiq)
+        PrintLine(DxfFileNo, ml.oir)
+        PrintLine(DxfFileNo, ml.ois)
+        PrintLine(DxfFileNo, ml.oif)
         PrintLine(DxfFileNo, WakuX)
-        PrintLine(DxfFileNo, ml.mojiZahyouy2)
+        PrintLine(DxfFileNo, ml.oig)
         PrintLine(DxfFileNo, WakuY)
-        PrintLine(DxfFileNo, ml.lineZahyoux2)
+        PrintLine(DxfFileNo, ml.oit)
         PrintLine(DxfFileNo, WakuX + 18100)
-        PrintLine(DxfFileNo, ml.lineZahyouy2)
+        PrintLine(DxfFileNo, ml.oiu)
         PrintLine(DxfFileNo, WakuY)
-        PrintLine(DxfFileNo, ml.dxfENDS)
+        PrintLine(DxfFileNo, ml.oiv)
 
-        PrintLine(DxfFileNo, ml.lineStart)
-        PrintLine(DxfFileNo, ml.mojiZahyouxy2)
-        PrintLine(DxfFileNo, ml.lineName)
-        PrintLine(DxfFileNo, ml.lineCode1)
-        PrintLine(DxfFileNo, ml.lineCode2)
-        PrintLine(DxfFileNo, ml.mojiAngle2)
-        PrintLine(DxfFileNo, ml.lineType1)
-        PrintLine(DxfFileNo, ml.mojiLayer2)
+        PrintLine(DxfFileNo, ml.oin)
+        PrintLine(DxfFileNo, ml.oio)
+        PrintLine(DxfFileNo, ml.kux)
+        PrintLine(DxfFileNo, ml.oip)
+        PrintLine(DxfFileNo, ml.oiq)
+        PrintLine(DxfFileNo, ml.oir)
+        PrintLine(DxfFileNo, ml.ois)
+        PrintLine(DxfFileNo, ml.oif)
         PrintLine(DxfFileNo, WakuX)
-        PrintLine(DxfFileNo, ml.mojiZahyouy2)
+        PrintLine(DxfFileNo, ml.oig)
         PrintLine(DxfFileNo, WakuY2)
-        PrintLine(DxfFileNo, ml.lineZahyoux2)
+        PrintLine(DxfFileNo, ml.oit)
         PrintLine(DxfFileNo, WakuX)
-        PrintLine(DxfFileNo, ml.lineZahyouy2)
+        PrintLine(DxfFileNo, ml.oiu)
         PrintLine(DxfFileNo, WakuY)
-        PrintLine(DxfFileNo, ml.dxfENDS)
+        PrintLine(DxfFileNo, ml.oiv)
 
-        PrintLine(DxfFileNo, ml.lineStart)
-        PrintLine(DxfFileNo, ml.mojiZahyouxy2)
-        PrintLine(DxfFileNo, ml.lineName)
-        PrintLine(DxfFileNo, ml.lineCode1)
-        PrintLine(DxfFileNo, ml.lineCode2)
-        PrintLine(DxfFileNo, ml.mojiAngle2)
-        PrintLine(DxfFileNo, ml.lineType1)
-        PrintLine(DxfFileNo, ml.mojiLayer2)
+        PrintLine(DxfFileNo, ml.oin)
+        PrintLine(DxfFileNo, ml.oio)
+        PrintLine(DxfFileNo, ml.kux)
+        PrintLine(DxfFileNo, ml.oip)
+        PrintLine(DxfFileNo, ml.oiq)
+        PrintLine(DxfFileNo, ml.oir)
+        PrintLine(DxfFileNo, ml.ois)
+        PrintLine(DxfFileNo, ml.oif)
         PrintLine(DxfFileNo, WakuX + 18100)
-        PrintLine(DxfFileNo, ml.mojiZahyouy2)
+        PrintLine(DxfFileNo, ml.oig)
         PrintLine(DxfFileNo, WakuY2)
-        PrintLine(DxfFileNo, ml.lineZahyoux2)
+        PrintLine(DxfFileNo, ml.oit)
         PrintLine(DxfFileNo, WakuX + 18100)
-        PrintLine(DxfFileNo, ml.lineZahyouy2)
+        PrintLine(DxfFileNo, ml.oiu)
         PrintLine(DxfFileNo, WakuY)
-        PrintLine(DxfFileNo, ml.dxfENDS)
+        PrintLine(DxfFileNo, ml.oiv)
 
     End Sub
 End Class

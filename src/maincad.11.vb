@@ -33,9 +33,9 @@ Partial Public Class maincad
             workDakenritu = 2
         End If
 
-        ' While ToolStip概要 is checked, switching tools does nothing. The test comes before the
+        ' While ToolStrip概要 is checked, switching tools does nothing. The test comes before the
         ' wait cursor is set, so this exit leaves the cursor untouched.
-        If ToolStip概要.Checked Then Exit Sub
+        If ToolStrip概要.Checked Then Exit Sub
 
         ' Everything from here to the Select runs on every CheckedChanged. That includes the event
         ' raised by the button being unchecked, so each reset below must give the same result when

@@ -39,7 +39,7 @@ Partial Public Class maincad
             If HAYAIMONOGATI Then
                 wDir = Dir(KanriPCname, vbHidden)
                 If wDir <> "" Then
-                    SetAttr(KanriPCname, VbFileAttribute.vbNormal)
+                    SetAttr(KanriPCname, FileAttribute.Normal)
                     File.Delete(KanriPCname)
                 End If
             End If

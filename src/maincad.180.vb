@@ -112,10 +112,10 @@ NAX:
 
 JK0:
         'ΙΙͺΗ
-        HANAME()
+        tkq()
 
         ' Each PrintLine writes one line, so an ml label and its value alternate. Every text
-        ' entity is wrapped by HANAME() before and MZNO() after, and the pairs must stay in this
+        ' entity is wrapped by tkq() before and tkr() after, and the pairs must stay in this
         ' order.
         PrintLine(iqa, ml.oif)
         If mh.DxfCADType = 1 Then
@@ -133,7 +133,7 @@ JK0:
         PrintLine(iqa, ml.mbt)
 
         '''Oρ
-        MZNO()
+        tkr()
 
         'ΚΰNoO(½o^)
         ikw = ikw - 600
@@ -147,7 +147,7 @@ JK0:
 
 
         'HR
-        HANAME()
+        tkq()
         SBH = ml.kmz
 
         PrintLine(iqa, ml.oif)
@@ -166,10 +166,10 @@ JK0:
         PrintLine(iqa, ml.oii)
         PrintLine(iqa, SBH) 'Nj[j[
 
-        MZNO()
+        tkr()
 
         '''wψ
-        HANAME()
+        tkq()
         SBH = ml.lii
 
         PrintLine(iqa, ml.oif)
@@ -187,10 +187,10 @@ JK0:
         PrintLine(iqa, ml.oii)
         PrintLine(iqa, SBH) 'Nj[j[
 
-        MZNO()
+        tkr()
 
         'OF[Y
-        HANAME()
+        tkq()
         SBH = ml.lou
 
         PrintLine(iqa, ml.oif)
@@ -206,10 +206,10 @@ JK0:
         PrintLine(iqa, ml.oii)
         PrintLine(iqa, SBH) 'Nj[j[
 
-        MZNO()
+        tkr()
 
         'J[Y
-        HANAME()
+        tkq()
         SBH = ml.lov
 
         PrintLine(iqa, ml.oif)
@@ -225,7 +225,7 @@ JK0:
         PrintLine(iqa, ml.oii)
         PrintLine(iqa, SBH) 'Nj[j[
 
-        MZNO()
+        tkr()
 
         szc = 0
         ' Siai is set to 0 above, so these counters always start fresh.
@@ -305,7 +305,7 @@ Cd2:
 
             '''Oρ
             ikw = ikw - 400
-            HANAME()
+            tkq()
 
             SBH = Format(mh.KabeSiyoDB(KabeTenkai2, 0), ml.kfa)
 
@@ -324,10 +324,10 @@ Cd2:
             PrintLine(iqa, ml.oii)
             PrintLine(iqa, SBH) 'Nj[j[
 
-            MZNO()
+            tkr()
 
             '[ΚΗΚΉ΅
-            HANAME()
+            tkq()
             ' Floor names are joined in floor order 1, 2, 3, and the text is written even when
             ' empty.
             Sene = ""
@@ -351,7 +351,7 @@ Cd2:
             PrintLine(iqa, ml.oii)
             PrintLine(iqa, Sene)
 
-            MZNO()
+            tkr()
 
 
             'rCZbg
@@ -359,7 +359,7 @@ Cd2:
                 Sene = mh.KabeSiyoList(0, 0)
                 If Sene <> "" Then
                     'AV
-                    HANAME()
+                    tkq()
                     PrintLine(iqa, ml.oif)
                     PrintLine(iqa, ikv + 4500)
                     PrintLine(iqa, ml.oig)
@@ -368,7 +368,7 @@ Cd2:
                     PrintLine(iqa, Mojisize)
                     PrintLine(iqa, ml.oii)
                     PrintLine(iqa, Sene) 'Nj[j[\Ά
-                    MZNO()
+                    tkr()
                 End If
 
                 ' When all three right-hand entries are empty, the first line shows the formatted
@@ -382,7 +382,7 @@ Cd2:
                 End If
 
                 If Sene <> "" Then
-                    HANAME()
+                    tkq()
                     PrintLine(iqa, ml.oif)
                     If mh.DxfCADType = 1 Then
                         PrintLine(iqa, ikv + 12750 - ((Len(Sene) * Mojisize) / 4))
@@ -397,7 +397,7 @@ Cd2:
                     PrintLine(iqa, ml.oii)
                     PrintLine(iqa, Sene) 'Nj[j[\Ά
 
-                    MZNO()
+                    tkr()
                 End If
 
                 ikw = ikw - ilg
@@ -405,7 +405,7 @@ Cd2:
                 Sene = mh.KabeSiyoList(1, 0)
                 If Sene <> "" Then
                     'AV
-                    HANAME()
+                    tkq()
                     PrintLine(iqa, ml.oif)
                     PrintLine(iqa, ikv + 4500)
                     PrintLine(iqa, ml.oig)
@@ -414,13 +414,13 @@ Cd2:
                     PrintLine(iqa, Mojisize)
                     PrintLine(iqa, ml.oii)
                     PrintLine(iqa, Sene) 'Nj[j[\Ά
-                    MZNO()
+                    tkr()
                 End If
 
                 Sene = mh.KabeSiyoList(1, 1)
                 If Sene <> "" Then
 
-                    HANAME()
+                    tkq()
                     PrintLine(iqa, ml.oif)
                     If mh.DxfCADType = 1 Then
                         PrintLine(iqa, ikv + 12750 - ((Len(Sene) * Mojisize) / 4))
@@ -435,7 +435,7 @@ Cd2:
                     PrintLine(iqa, ml.oii)
                     PrintLine(iqa, Sene)
 
-                    MZNO()
+                    tkr()
                 End If
 
                 ikw = ikw - ilg
@@ -443,7 +443,7 @@ Cd2:
                 Sene = mh.KabeSiyoList(2, 0)
                 If Sene <> "" Then
                     'AV
-                    HANAME()
+                    tkq()
                     PrintLine(iqa, ml.oif)
                     PrintLine(iqa, ikv + 4500)
                     PrintLine(iqa, ml.oig)
@@ -452,12 +452,12 @@ Cd2:
                     PrintLine(iqa, Mojisize)
                     PrintLine(iqa, ml.oii)
                     PrintLine(iqa, Sene) 'Nj[j[\Ά
-                    MZNO()
+                    tkr()
                 End If
 
                 Sene = mh.KabeSiyoList(2, 1)
                 If Sene <> "" Then
-                    HANAME()
+                    tkq()
 
                     PrintLine(iqa, ml.oif)
                     If mh.DxfCADType = 1 Then
@@ -472,7 +472,7 @@ Cd2:
                     PrintLine(iqa, ml.oii)
                     PrintLine(iqa, Sene)
 
-                    MZNO()
+                    tkr()
                 End If
 
 

@@ -234,7 +234,7 @@ Partial Public Class maincad
             Me.TabControl1.Enabled = False
             Me.Panel印刷.Visible = True
 
-            teu()
+            AP終了チェック()
 
             ' This exit keeps the normal path from falling into the error handler below.
             Exit Sub
@@ -510,7 +510,7 @@ TaiyoSkip:
             End If
         End If
 
-        teu()
+        AP終了チェック()
 
         ' HozonCHK is checked again after the steps above, before the long calculation starts.
         If mh.HozonCHK = True Then
@@ -828,7 +828,7 @@ Shindogoto:
         GroupBox1.Enabled = False
         GroupBox2.Enabled = False
 
-        teu()
+        AP終了チェック()
 
         main_bord.Enabled = False
         ProgressBar進捗.Value = 0
