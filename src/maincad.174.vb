@@ -597,7 +597,7 @@ Partial Public Class maincad
 
 
         ikw = ikw - ilf
-        Call tmd()
+        Call tks()
 
         ' This is the same divider as above, but iky now holds the row saved after the zkey row,
         ' so this one covers only the lower rows.
@@ -852,7 +852,7 @@ Partial Public Class maincad
         Call tkr()
 
         ikw = ikw - ilf
-        Call tme()
+        Call tks()
 
 ErrorPart:
 

@@ -140,7 +140,7 @@ JK0:
         ' ikx keeps the y of the table top, and all vertical grid lines run from it down to the
         ' final ikw.
         ikx = ikw
-        SETUGOKI2()
+        tks()
 
         ikw = ikw - ile
 
@@ -300,7 +300,7 @@ Cd2:
             ikw = ikw - ilf
 
             'ClrNj[\Ά
-            CLA()
+            tks()
 
 
             '''Oρ
@@ -497,7 +497,7 @@ Cd4:
         'Xgbγ
         '''Oρ
         ikw = ikw - 150
-        CLA()
+        tks()
 
         If szc < 22 Then
             ' Blank rows fill the leftover slots, 900 down each, so the grid is always 22 rows
@@ -505,7 +505,7 @@ Cd4:
             For sx = 1 To (22 - szc)
 
                 ikw = ikw - 900
-                CLA()
+                tks()
 
             Next
         End If

@@ -144,7 +144,7 @@ Partial Public Class maincad
 
         ikw = ikw - ilf
 
-        Call tmc()
+        Call tks()
 
         ' Writes exactly twenty wall rows, 0 to 19. Each row is 400 below the previous separator
         ' and has three sub-lines spaced ilg apart, holding KabeYoso columns 0/3, 1/4 and 2/5.
@@ -526,7 +526,7 @@ Partial Public Class maincad
             If i < 19 Then
 
                 ikw = ikw - 150
-                Call tmc()
+                Call tks()
 
             End If
 
