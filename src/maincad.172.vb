@@ -55,6 +55,16 @@ Partial Public Class maincad
         iqu = fname
         iqv = filedataREAD
     End Sub
+
+    ''' <summary>
+    ''' Puts the file just read at the top of the load history, saves the history and rebuilds its
+    ''' menu.
+    ''' </summary>
+    Private Sub 読込履歴追加保存()
+        tlx()
+        tnq()
+        tii()
+    End Sub
 #Region "保存処理thebgin-@THE END"
 #Region "設計概要書の内容を保存処理 @the bgin"
     Public Sub savefileALL()

@@ -31,7 +31,7 @@ Partial Public Class maincad
             ElseIf ma.mh.KeisanHoho = 12 And ma.mh.建物重量選択3Chk = 3 Then
             End If
             ' Clearing the box fires this handler again. That second pass takes the normal path
-            ' below, stores False and redraws, so this pass can exit without calling pctview.
+            ' below, stores False and redraws, so this pass can exit without calling GamenSaihyoji.
             Check考慮無床面有.Checked = False
             ma.mh.YukamensekiKoryoChk = False
             Exit Sub
@@ -43,7 +43,7 @@ Partial Public Class maincad
             ma.mh.YukamensekiKoryoChk = False
         End If
 
-        pctview() : StatusHyoji()
+        GamenSaihyoji() : StatusHyoji()
     End Sub
 
     Private Sub ButtonＤＸＦ図面_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonＤＸＦ図面.Click
@@ -221,7 +221,7 @@ Partial Public Class maincad
 
         TabControl1.Visible = False
         ' Lets the hidden tab control repaint before the remaining layout changes and the redraw
-        ' in pctkei.
+        ' in tcr.
         Application.DoEvents()
         Panelグリッド分割.Enabled = False
         Panel上下階枠.Enabled = False
@@ -232,9 +232,9 @@ Partial Public Class maincad
         ToolStrip概要.Checked = False
         ToolStrip概要.Image = My.Resources.Settei1
         RadioButtonＸ方向.Checked = True
-        ' Set before pctkei so the redraw uses this axis setting.
+        ' Set before tcr so the redraw uses this axis setting.
         ma.mh.JikuHyoji = 1
-        pctkei()
+        tcr()
 
         GroupBox2.Visible = True
 

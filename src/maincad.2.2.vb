@@ -252,15 +252,15 @@ Partial Public Class maincad
         End If
 
 
-        Call 読込後データ設定()
-        Call 読込後画面設定()
+        Call tlx()
+        Call tii()
         ' The title shows mh.Komoku(0) or the file name, depending on mh.FormNameChk.
         If mh.FormNameChk = False Then
             Me.Text = ml.AppName4 & mh.Komoku(0)
         Else
             Me.Text = ml.AppName4 & mh.FileName
         End If
-        Call 画面再描画()
+        Call teo()
         ファイルToolStripMenuItem.Enabled = True
         If mh.KOJIFOLDACount > 0 Then 読込履歴ToolStripMenuItem.Enabled = True
         環境設定ToolStripMenuItem.Enabled = True

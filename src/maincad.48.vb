@@ -287,7 +287,7 @@ TUTIKASKIP:
                 If JikuHyoji = 0 Then
                     Call GamenSaihyoji()
                 ElseIf JikuHyoji = 1 Or JikuHyoji = 2 Then
-                    Call cadMode()
+                    Call tcr()
                 End If
             Case 2 '任意軸名ToolStripMenuItem_Click
                 環境設定内容ToolStripMenuItem.Checked = False
@@ -299,7 +299,7 @@ TUTIKASKIP:
                 If JikuHyoji = 0 Then
                     Call GamenSaihyoji()
                 ElseIf JikuHyoji = 1 Or JikuHyoji = 2 Then
-                    Call cadMode()
+                    Call tcr()
                 End If
             Case 3 'デフォルトToolStripMenuItem_Click
                 環境設定内容ToolStripMenuItem.Checked = False
@@ -311,7 +311,7 @@ TUTIKASKIP:
                 If JikuHyoji = 0 Then
                     Call GamenSaihyoji()
                 ElseIf JikuHyoji = 1 Or JikuHyoji = 2 Then
-                    Call cadMode()
+                    Call tcr()
                 End If
         End Select
     End Sub

@@ -1190,7 +1190,7 @@ DONE:
 
         ' Runs only when KOJIFOLDACount is positive.
         If KOJIFOLDACount > 0 Then
-            Common_ora()
+            tii()
         End If
 
         ' AppActivate raises when no window has that title, and the error is passed over.

@@ -309,7 +309,7 @@ myerr:
                     GamenSaihyoji()
                     main_bord.Focus()
                 ElseIf JikuHyoji = 1 Or JikuHyoji = 2 Or JikuHyoji = 3 Then
-                    HyojiSyori_sub()
+                    tcr()
                     sub_bord.Focus()
                 End If
             Else
@@ -394,7 +394,7 @@ myerr:
             Panel筋かい表.Left = main_bord.Left + main_bord.Width - Panel筋かい表.Width
             Panel筋かい表.Top = main_bord.Top
         ElseIf JikuHyoji = 1 Or JikuHyoji = 2 Or JikuHyoji = 3 Then
-            HyojiSyori_sub()
+            tcr()
             Panel筋かい表.Left = sub_bord.Left + sub_bord.Width - Panel筋かい表.Width
             Panel筋かい表.Top = sub_bord.Top
         End If

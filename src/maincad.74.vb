@@ -198,7 +198,7 @@ kake1_3_kita:
         Next i
         If mh.WorkStyle <> 112 Then
             ' Runs after each edge is finished, so up to four times per call.
-            Gamen_Re()
+            GamenSaihyoji()
         End If
         GoTo kake_kanry
 
