@@ -896,4 +896,63 @@ SUMI2:
 
     End Sub
 
+    ''' <summary>
+    ''' Writes the drawn segment (imi, imm)-(imk, imo) into columns 1 to 4 of row LineCount, cut to
+    ''' tenths as tgo does for BunkatuData: level and upright lines and the longer axis put the
+    ''' smaller coordinate first.
+    ''' </summary>
+    Private Sub tgn()
+        If Int(imm * 10) / 10 = Int(imo * 10) / 10 Then
+            If imi < imk Then
+                mh.CadData(mh.LineCount, 1) = Int(imi * 10 + 0.1) / 10
+                mh.CadData(mh.LineCount, 2) = Int(imm * 10 + 0.1) / 10
+                mh.CadData(mh.LineCount, 3) = Int(imk * 10 + 0.1) / 10
+                mh.CadData(mh.LineCount, 4) = Int(imm * 10 + 0.1) / 10
+            Else
+                mh.CadData(mh.LineCount, 1) = Int(imk * 10 + 0.1) / 10
+                mh.CadData(mh.LineCount, 2) = Int(imm * 10 + 0.1) / 10
+                mh.CadData(mh.LineCount, 3) = Int(imi * 10 + 0.1) / 10
+                mh.CadData(mh.LineCount, 4) = Int(imm * 10 + 0.1) / 10
+            End If
+        ElseIf Int(imi * 10) / 10 = Int(imk * 10) / 10 Then
+            If imm < imo Then
+                mh.CadData(mh.LineCount, 1) = Int(imi * 10 + 0.1) / 10
+                mh.CadData(mh.LineCount, 2) = Int(imm * 10 + 0.1) / 10
+                mh.CadData(mh.LineCount, 3) = Int(imi * 10 + 0.1) / 10
+                mh.CadData(mh.LineCount, 4) = Int(imo * 10 + 0.1) / 10
+            Else
+                mh.CadData(mh.LineCount, 1) = Int(imi * 10 + 0.1) / 10
+                mh.CadData(mh.LineCount, 2) = Int(imo * 10 + 0.1) / 10
+                mh.CadData(mh.LineCount, 3) = Int(imi * 10 + 0.1) / 10
+                mh.CadData(mh.LineCount, 4) = Int(imm * 10 + 0.1) / 10
+            End If
+        Else
+            If Math.Abs(imi - imk) >= Math.Abs(imm - imo) Then
+                If imi < imk Then
+                    mh.CadData(mh.LineCount, 1) = Int(imi * 10 + 0.1) / 10
+                    mh.CadData(mh.LineCount, 2) = Int(imm * 10 + 0.1) / 10
+                    mh.CadData(mh.LineCount, 3) = Int(imk * 10 + 0.1) / 10
+                    mh.CadData(mh.LineCount, 4) = Int(imo * 10 + 0.1) / 10
+                Else
+                    mh.CadData(mh.LineCount, 1) = Int(imk * 10 + 0.1) / 10
+                    mh.CadData(mh.LineCount, 2) = Int(imo * 10 + 0.1) / 10
+                    mh.CadData(mh.LineCount, 3) = Int(imi * 10 + 0.1) / 10
+                    mh.CadData(mh.LineCount, 4) = Int(imm * 10 + 0.1) / 10
+                End If
+            Else
+                If imm < imo Then
+                    mh.CadData(mh.LineCount, 1) = Int(imi * 10 + 0.1) / 10
+                    mh.CadData(mh.LineCount, 2) = Int(imm * 10 + 0.1) / 10
+                    mh.CadData(mh.LineCount, 3) = Int(imk * 10 + 0.1) / 10
+                    mh.CadData(mh.LineCount, 4) = Int(imo * 10 + 0.1) / 10
+                Else
+                    mh.CadData(mh.LineCount, 1) = Int(imk * 10 + 0.1) / 10
+                    mh.CadData(mh.LineCount, 2) = Int(imo * 10 + 0.1) / 10
+                    mh.CadData(mh.LineCount, 3) = Int(imi * 10 + 0.1) / 10
+                    mh.CadData(mh.LineCount, 4) = Int(imm * 10 + 0.1) / 10
+                End If
+            End If
+        End If
+    End Sub
+
 End Class
