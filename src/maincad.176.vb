@@ -846,7 +846,7 @@ Partial Public Class maincad
         PrintLine(iqa, ma.ml.oih()) : PrintLine(iqa, ilc) : PrintLine(iqa, ma.ml.oii()) : PrintLine(iqa, a1) : tkr()
 
         ikw = ikw - ilf
-        tmd()
+        tks()
         PrintLine(iqa, ma.ml.oin()) : PrintLine(iqa, ma.ml.oio()) : PrintLine(iqa, ma.ml.kux()) : PrintLine(iqa, ma.ml.oip())
         PrintLine(iqa, ma.ml.oiq()) : PrintLine(iqa, ma.ml.oir()) : PrintLine(iqa, ma.ml.ois())
         ' A vertical divider at ikv + 9100 runs from iky down to the current ikw. It splits
@@ -881,7 +881,7 @@ Partial Public Class maincad
         PrintLine(iqa, ma.ml.oih()) : PrintLine(iqa, ilc) : PrintLine(iqa, ma.ml.oii()) : PrintLine(iqa, a1) : tkr()
 
         ikw = ikw - ilf
-        tmd()
+        tks()
         ' ilc is a field, so the height of 200 stays in force for anything written after this
         ' method returns.
         ilc = 200
