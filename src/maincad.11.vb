@@ -2,6 +2,10 @@ Imports Microsoft.VisualBasic.PowerPacks
 Imports System.Drawing.Printing
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
+    Private ioi As Boolean
+    Private ine As Boolean
+    Private inr As Integer
+    Private iol As Integer
 
     ''' <summary>
     ''' One handler for every drawing-tool button on this screen. It resets state shared by all
@@ -29,9 +33,9 @@ Partial Public Class maincad
             workDakenritu = 2
         End If
 
-        ' While ToolStip概要 is checked, switching tools does nothing. The test comes before the
+        ' While ToolStrip概要 is checked, switching tools does nothing. The test comes before the
         ' wait cursor is set, so this exit leaves the cursor untouched.
-        If ToolStip概要.Checked Then Exit Sub
+        If ToolStrip概要.Checked Then Exit Sub
 
         ' Everything from here to the Select runs on every CheckedChanged. That includes the event
         ' raised by the button being unchecked, so each reset below must give the same result when

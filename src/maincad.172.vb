@@ -13,6 +13,58 @@ Partial Public Class maincad
     Private filedataREAD As Boolean
     Private readtimeNOW As Date
 #End Region
+
+    ''' <summary>
+    ''' Reads the lock YomikomiFileName (host name, date, time, one to a line) into fname. A lock
+    ''' that cannot be read sets filedataREAD.
+    ''' </summary>
+    Private Sub 使用中ファイル読込()
+        Dim FN As Integer = FreeFile()
+        ReDim fname(2)
+        fname(0) = "" : fname(1) = "" : fname(2) = ""
+        Try
+            FileOpen(FN, YomikomiFileName, OpenMode.Input)
+            For i As Integer = 0 To 2
+                If EOF(FN) Then Exit For
+                fname(i) = LineInput(FN)
+            Next
+        Catch ex As Exception
+            filedataREAD = True
+        Finally
+            FileClose(FN)
+        End Try
+    End Sub
+
+    Private Sub 最終PC情報読込()
+        filedataREAD = False
+        使用中ファイル読込()
+        最終PC情報 = fname
+        読込中止Chk = filedataREAD
+    End Sub
+
+    Private Sub File_Yomikomi_Cut_CHK()
+        filedataREAD = False
+        使用中ファイル読込()
+        KanriPC = fname
+        boolream = filedataREAD
+    End Sub
+
+    Private Sub tff()
+        filedataREAD = False
+        使用中ファイル読込()
+        iqu = fname
+        iqv = filedataREAD
+    End Sub
+
+    ''' <summary>
+    ''' Puts the file just read at the top of the load history, saves the history and rebuilds its
+    ''' menu.
+    ''' </summary>
+    Private Sub 読込履歴追加保存()
+        tlx()
+        tnq()
+        tii()
+    End Sub
 #Region "保存処理thebgin-@THE END"
 #Region "設計概要書の内容を保存処理 @the bgin"
     Public Sub savefileALL()
@@ -175,7 +227,7 @@ Partial Public Class maincad
             ' Only ml.nou files get a lock. The lock name is the file name with its last 4
             ' characters replaced by ml.nov.
             If (LCase(Strings.Right(OpenFileDialog1.FileName, 4)) = ml.nou) Then
-                YomikomiFileName = Strings.Left(OpenFileDialog1.FileName, Len(OpenFileDialog1.FileName) - 4)
+                YomikomiFileName = Strings.Left(OpenFileDialog1.FileName, Strings.Len(OpenFileDialog1.FileName) - 4)
                 YomikomiFileName = YomikomiFileName + ml.nov
                 ' Dir with Hidden finds the lock whether or not it is hidden.
                 sekkeiNAME = Dir(YomikomiFileName, FileAttribute.Hidden)
@@ -308,13 +360,13 @@ Partial Public Class maincad
             ' Same extension tests as above. Any other extension has already left through
             ' Label_END.
             If (LCase(Strings.Right(OpenFileDialog1.FileName, 4)) = ml.nou) Then
-                タブページ読込()
+                tgx()
             ElseIf (LCase(Strings.Right(OpenFileDialog1.FileName, 4)) = ml.npa) Then
-                タブページ読込XA()
+                tgy()
             ElseIf (LCase(Strings.Right(OpenFileDialog1.FileName, 3)) = ml.npb) Then
-                タブページ読込B()
+                tha()
             ElseIf (LCase(Strings.Right(OpenFileDialog1.FileName, 4)) = ml.npc) Then
-                タブページ読込B()
+                tha()
             End If
             DATADRIVE = ""
             dx = OpenFileDialog1.FileName
@@ -336,7 +388,7 @@ Partial Public Class maincad
                     End If
                 End If
             Loop
-            DATADRIVE = Strings.Left(DATADRIVE, Len(DATADRIVE) - 1)
+            DATADRIVE = Strings.Left(DATADRIVE, Strings.Len(DATADRIVE) - 1)
 
             FileName = dx
 
@@ -510,7 +562,7 @@ Label_CLOSE:
             Loop
 
             '************************
-            Call JikuDataGet()
+            Call thi()
             ' JikuHyoji 1 or 2 is handed to JIKUHYOJIGENGO. Any other value switches to back-data
             ' display and re-enables the edit, view and print menus.
             If JikuHyoji = 1 Or JikuHyoji = 2 Then
@@ -558,7 +610,7 @@ Label_CLOSE:
                     End If
                 End If
             Loop
-            DXFDRIVE = Strings.Left(DXFDRIVE, Len(DXFDRIVE) - 1)
+            DXFDRIVE = Strings.Left(DXFDRIVE, Strings.Len(DXFDRIVE) - 1)
         Else
             ファイルToolStripMenuItem.Enabled = True
             If KOJIFOLDACount > 0 Then

@@ -2,6 +2,10 @@ Imports Microsoft.VisualBasic.CompilerServices
 
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
+    Private ile As Single
+    Private ilf As Single
+    Private iky As Single
+    Private ikz As Single
 
     ''' <summary>
     ''' Writes the eccentricity section of the check sheet for floor ilt into file iqa. ikw is the
@@ -593,7 +597,7 @@ Partial Public Class maincad
 
 
         ikw = ikw - ilf
-        Call tmd()
+        Call tks()
 
         ' This is the same divider as above, but iky now holds the row saved after the zkey row,
         ' so this one covers only the lower rows.
@@ -848,9 +852,35 @@ Partial Public Class maincad
         Call tkr()
 
         ikw = ikw - ilf
-        Call tme()
+        Call tks()
 
 ErrorPart:
 
     End Sub
+    ''' <summary>
+    ''' Opens a text record on iqa (DXFMojiStart); the caller writes position, height and text next.
+    ''' </summary>
+    Private Sub tkq()
+        DxfFileNo = iqa
+        DXFMojiStart()
+    End Sub
+
+    ''' <summary>
+    ''' Closes the text record opened by tkq (DXFMojiEnd).
+    ''' </summary>
+    Private Sub tkr()
+        DxfFileNo = iqa
+        DXFMojiEnd()
+    End Sub
+
+    ''' <summary>
+    ''' Divider: a horizontal line at ikw across the sheet from ikv (DXFWakuLine1).
+    ''' </summary>
+    Private Sub tks()
+        DxfFileNo = iqa
+        WakuX = ikv
+        WakuY = ikw
+        DXFWakuLine1()
+    End Sub
+
 End Class

@@ -2,6 +2,8 @@ Partial Public Class maincad
     Inherits Form
 
     Private Sub tma()
+        Dim Mojisize As Integer
+        Dim FA As Single
         Dim sv As Integer = 0
         Dim sx As Integer = 0
         Dim slc As Single
@@ -110,10 +112,10 @@ NAX:
 
 JK0:
         'ΙΙͺΗ
-        HANAME()
+        tkq()
 
         ' Each PrintLine writes one line, so an ml label and its value alternate. Every text
-        ' entity is wrapped by HANAME() before and MZNO() after, and the pairs must stay in this
+        ' entity is wrapped by tkq() before and tkr() after, and the pairs must stay in this
         ' order.
         PrintLine(iqa, ml.oif)
         If mh.DxfCADType = 1 Then
@@ -131,21 +133,21 @@ JK0:
         PrintLine(iqa, ml.mbt)
 
         '''Oρ
-        MZNO()
+        tkr()
 
         'ΚΰNoO(½o^)
         ikw = ikw - 600
         ' ikx keeps the y of the table top, and all vertical grid lines run from it down to the
         ' final ikw.
         ikx = ikw
-        SETUGOKI2()
+        tks()
 
         ikw = ikw - ile
 
 
 
         'HR
-        HANAME()
+        tkq()
         SBH = ml.kmz
 
         PrintLine(iqa, ml.oif)
@@ -164,10 +166,10 @@ JK0:
         PrintLine(iqa, ml.oii)
         PrintLine(iqa, SBH) 'Nj[j[
 
-        MZNO()
+        tkr()
 
         '''wψ
-        HANAME()
+        tkq()
         SBH = ml.lii
 
         PrintLine(iqa, ml.oif)
@@ -185,10 +187,10 @@ JK0:
         PrintLine(iqa, ml.oii)
         PrintLine(iqa, SBH) 'Nj[j[
 
-        MZNO()
+        tkr()
 
         'OF[Y
-        HANAME()
+        tkq()
         SBH = ml.lou
 
         PrintLine(iqa, ml.oif)
@@ -204,10 +206,10 @@ JK0:
         PrintLine(iqa, ml.oii)
         PrintLine(iqa, SBH) 'Nj[j[
 
-        MZNO()
+        tkr()
 
         'J[Y
-        HANAME()
+        tkq()
         SBH = ml.lov
 
         PrintLine(iqa, ml.oif)
@@ -223,7 +225,7 @@ JK0:
         PrintLine(iqa, ml.oii)
         PrintLine(iqa, SBH) 'Nj[j[
 
-        MZNO()
+        tkr()
 
         szc = 0
         ' Siai is set to 0 above, so these counters always start fresh.
@@ -298,12 +300,12 @@ Cd2:
             ikw = ikw - ilf
 
             'ClrNj[\Ά
-            CLA()
+            tks()
 
 
             '''Oρ
             ikw = ikw - 400
-            HANAME()
+            tkq()
 
             SBH = Format(mh.KabeSiyoDB(KabeTenkai2, 0), ml.kfa)
 
@@ -322,10 +324,10 @@ Cd2:
             PrintLine(iqa, ml.oii)
             PrintLine(iqa, SBH) 'Nj[j[
 
-            MZNO()
+            tkr()
 
             '[ΚΗΚΉ΅
-            HANAME()
+            tkq()
             ' Floor names are joined in floor order 1, 2, 3, and the text is written even when
             ' empty.
             Sene = ""
@@ -349,7 +351,7 @@ Cd2:
             PrintLine(iqa, ml.oii)
             PrintLine(iqa, Sene)
 
-            MZNO()
+            tkr()
 
 
             'rCZbg
@@ -357,7 +359,7 @@ Cd2:
                 Sene = mh.KabeSiyoList(0, 0)
                 If Sene <> "" Then
                     'AV
-                    HANAME()
+                    tkq()
                     PrintLine(iqa, ml.oif)
                     PrintLine(iqa, ikv + 4500)
                     PrintLine(iqa, ml.oig)
@@ -366,7 +368,7 @@ Cd2:
                     PrintLine(iqa, Mojisize)
                     PrintLine(iqa, ml.oii)
                     PrintLine(iqa, Sene) 'Nj[j[\Ά
-                    MZNO()
+                    tkr()
                 End If
 
                 ' When all three right-hand entries are empty, the first line shows the formatted
@@ -380,7 +382,7 @@ Cd2:
                 End If
 
                 If Sene <> "" Then
-                    HANAME()
+                    tkq()
                     PrintLine(iqa, ml.oif)
                     If mh.DxfCADType = 1 Then
                         PrintLine(iqa, ikv + 12750 - ((Len(Sene) * Mojisize) / 4))
@@ -395,7 +397,7 @@ Cd2:
                     PrintLine(iqa, ml.oii)
                     PrintLine(iqa, Sene) 'Nj[j[\Ά
 
-                    MZNO()
+                    tkr()
                 End If
 
                 ikw = ikw - ilg
@@ -403,7 +405,7 @@ Cd2:
                 Sene = mh.KabeSiyoList(1, 0)
                 If Sene <> "" Then
                     'AV
-                    HANAME()
+                    tkq()
                     PrintLine(iqa, ml.oif)
                     PrintLine(iqa, ikv + 4500)
                     PrintLine(iqa, ml.oig)
@@ -412,13 +414,13 @@ Cd2:
                     PrintLine(iqa, Mojisize)
                     PrintLine(iqa, ml.oii)
                     PrintLine(iqa, Sene) 'Nj[j[\Ά
-                    MZNO()
+                    tkr()
                 End If
 
                 Sene = mh.KabeSiyoList(1, 1)
                 If Sene <> "" Then
 
-                    HANAME()
+                    tkq()
                     PrintLine(iqa, ml.oif)
                     If mh.DxfCADType = 1 Then
                         PrintLine(iqa, ikv + 12750 - ((Len(Sene) * Mojisize) / 4))
@@ -433,7 +435,7 @@ Cd2:
                     PrintLine(iqa, ml.oii)
                     PrintLine(iqa, Sene)
 
-                    MZNO()
+                    tkr()
                 End If
 
                 ikw = ikw - ilg
@@ -441,7 +443,7 @@ Cd2:
                 Sene = mh.KabeSiyoList(2, 0)
                 If Sene <> "" Then
                     'AV
-                    HANAME()
+                    tkq()
                     PrintLine(iqa, ml.oif)
                     PrintLine(iqa, ikv + 4500)
                     PrintLine(iqa, ml.oig)
@@ -450,12 +452,12 @@ Cd2:
                     PrintLine(iqa, Mojisize)
                     PrintLine(iqa, ml.oii)
                     PrintLine(iqa, Sene) 'Nj[j[\Ά
-                    MZNO()
+                    tkr()
                 End If
 
                 Sene = mh.KabeSiyoList(2, 1)
                 If Sene <> "" Then
-                    HANAME()
+                    tkq()
 
                     PrintLine(iqa, ml.oif)
                     If mh.DxfCADType = 1 Then
@@ -470,7 +472,7 @@ Cd2:
                     PrintLine(iqa, ml.oii)
                     PrintLine(iqa, Sene)
 
-                    MZNO()
+                    tkr()
                 End If
 
 
@@ -495,7 +497,7 @@ Cd4:
         'Xgbγ
         '''Oρ
         ikw = ikw - 150
-        CLA()
+        tks()
 
         If szc < 22 Then
             ' Blank rows fill the leftover slots, 900 down each, so the grid is always 22 rows
@@ -503,7 +505,7 @@ Cd4:
             For sx = 1 To (22 - szc)
 
                 ikw = ikw - 900
-                CLA()
+                tks()
 
             Next
         End If

@@ -60,16 +60,16 @@ Partial Public Class maincad
         ' An empty standard leaves both lists empty after the clear above. A standard text that
         ' matches none of the branches below does the same.
         If Combo柱負担３径２階外規格3.Text = "" Then
-        ElseIf Combo柱負担３径２階外規格3.Text = KikakuHde Then
+        ElseIf Combo柱負担３径２階外規格3.Text = ml.KikakuHde Then
 
             ' This scans a fixed range of indices 0 to 380, so HasiraKyodo must hold at least 381
             ' entries. When a marker row appears more than once, the last one found is used.
             For ii = 0 To 380 'カウント
-                If HasiraKyodo(ii) = KikakuHdeNamiSitu Then
+                If HasiraKyodo(ii) = ml.KikakuHdeNamiSitu Then
                     weji = ii
-                ElseIf HasiraKyodo(ii) = KikakuHdeNamiSo Then
+                ElseIf HasiraKyodo(ii) = ml.KikakuHdeNamiSo Then
                     wejj = ii
-                ElseIf HasiraKyodo(ii) = KikakuHdeNamiKita Then
+                ElseIf HasiraKyodo(ii) = ml.KikakuHdeNamiKita Then
                     wejk = ii
                 End If
             Next
@@ -90,14 +90,14 @@ Partial Public Class maincad
             Next
             Combo柱負担３径２階外等級3.Items.Add("")
 
-        ElseIf Combo柱負担３径２階外規格3.Text = KikakuIze Then
+        ElseIf Combo柱負担３径２階外規格3.Text = ml.KikakuIze Then
 
             For ii = 0 To 380 'カウント
-                If HasiraKyodo(ii) = KikakuIzeNamiSitu Then
+                If HasiraKyodo(ii) = ml.KikakuIzeNamiSitu Then
                     weji = ii
-                ElseIf HasiraKyodo(ii) = KikakuIzeNamiSo Then
+                ElseIf HasiraKyodo(ii) = ml.KikakuIzeNamiSo Then
                     wejj = ii
-                ElseIf HasiraKyodo(ii) = KikakuIzeNamiKita Then
+                ElseIf HasiraKyodo(ii) = ml.KikakuIzeNamiKita Then
                     wejk = ii
                 End If
             Next
@@ -112,14 +112,14 @@ Partial Public Class maincad
             Next
             Combo柱負担３径２階外等級3.Items.Add("")
 
-        ElseIf Combo柱負担３径２階外規格3.Text = KikakuW Then
+        ElseIf Combo柱負担３径２階外規格3.Text = ml.KikakuW Then
 
             For ii = 0 To 380 'カウント
-                If HasiraKyodo(ii) = KikakuWNamiSitu Then
+                If HasiraKyodo(ii) = ml.KikakuWNamiSitu Then
                     weji = ii
-                ElseIf HasiraKyodo(ii) = KikakuWNamiSo Then
+                ElseIf HasiraKyodo(ii) = ml.KikakuWNamiSo Then
                     wejj = ii
-                ElseIf HasiraKyodo(ii) = KikakuWNamiKita Then
+                ElseIf HasiraKyodo(ii) = ml.KikakuWNamiKita Then
                     wejk = ii
                 End If
             Next
@@ -134,14 +134,14 @@ Partial Public Class maincad
             Next
             Combo柱負担３径２階外等級3.Items.Add("")
 
-        ElseIf Combo柱負担３径２階外規格3.Text = KikakuSDH Then
+        ElseIf Combo柱負担３径２階外規格3.Text = ml.KikakuSDH Then
 
             For ii = 0 To 380 'カウント
-                If HasiraKyodo(ii) = KikakuSDHNamiSitu Then
+                If HasiraKyodo(ii) = ml.KikakuSDHNamiSitu Then
                     weji = ii
-                ElseIf HasiraKyodo(ii) = KikakuSDHNamiSo Then
+                ElseIf HasiraKyodo(ii) = ml.KikakuSDHNamiSo Then
                     wejj = ii
-                ElseIf HasiraKyodo(ii) = KikakuSDHNamiKita Then
+                ElseIf HasiraKyodo(ii) = ml.KikakuSDHNamiKita Then
                     wejk = ii
                 End If
             Next
@@ -156,14 +156,14 @@ Partial Public Class maincad
             Next
             Combo柱負担３径２階外等級3.Items.Add("")
 
-        ElseIf Combo柱負担３径２階外規格3.Text = KikakuHD Then
+        ElseIf Combo柱負担３径２階外規格3.Text = ml.KikakuHD Then
 
             For ii = 0 To 380 'カウント
-                If HasiraKyodo(ii) = KikakuHDNamiSitu Then
+                If HasiraKyodo(ii) = ml.KikakuHDNamiSitu Then
                     weji = ii
-                ElseIf HasiraKyodo(ii) = KikakuHDNamiSo Then
+                ElseIf HasiraKyodo(ii) = ml.KikakuHDNamiSo Then
                     wejj = ii
-                ElseIf HasiraKyodo(ii) = KikakuHDNamiKita Then
+                ElseIf HasiraKyodo(ii) = ml.KikakuHDNamiKita Then
                     wejk = ii
                 End If
             Next
@@ -304,7 +304,7 @@ Partial Public Class maincad
                 ' it. If a delimiter is missing, InStr gives 0 and Mid from position 1 keeps the
                 ' whole string for that pass.
                 For iii = 1 To 4 '0～3	列	樹種	当座	細長	低減	有効	負担
-                    sgijj = VB.Mid(sgijj, InStr(sgijj, ShikakuB) + 1)
+                    sgijj = VB.Mid(sgijj, InStr(sgijj, ml.ShikakuB) + 1)
                 Next iii
                 GoTo labelA1
 
@@ -313,7 +313,7 @@ Partial Public Class maincad
         Next ii
 
         ' HasiraK0 is shown only when all three parts are set and no row contains the key.
-        Label柱負担３径２階外強度3.Text = HasiraK0
+        Label柱負担３径２階外強度3.Text = ml.HasiraK0
         Exit Sub
 
         'データがあった場合の表示
@@ -375,16 +375,16 @@ labelA1:
         Label柱負担３径２階内任21.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Window)
 
         If Combo柱負担３径２階内規格1.Text = "" Then
-        ElseIf Combo柱負担３径２階内規格1.Text = KikakuHde Then
+        ElseIf Combo柱負担３径２階内規格1.Text = ml.KikakuHde Then
 
             ' Same marker scan as the outer-post handler: indices 0 to 380, the last match wins,
             ' and a marker that is not found stays at 0.
             For ii = 0 To 380 'カウント
-                If HasiraKyodo(ii) = KikakuHdeNamiSitu Then
+                If HasiraKyodo(ii) = ml.KikakuHdeNamiSitu Then
                     weji = ii
-                ElseIf HasiraKyodo(ii) = KikakuHdeNamiSo Then
+                ElseIf HasiraKyodo(ii) = ml.KikakuHdeNamiSo Then
                     wejj = ii
-                ElseIf HasiraKyodo(ii) = KikakuHdeNamiKita Then
+                ElseIf HasiraKyodo(ii) = ml.KikakuHdeNamiKita Then
                     wejk = ii
                 End If
             Next
@@ -399,14 +399,14 @@ labelA1:
             Next
             Combo柱負担３径２階内等級1.Items.Add("")
 
-        ElseIf Combo柱負担３径２階内規格1.Text = KikakuIze Then
+        ElseIf Combo柱負担３径２階内規格1.Text = ml.KikakuIze Then
 
             For ii = 0 To 380 'カウント
-                If HasiraKyodo(ii) = KikakuIzeNamiSitu Then
+                If HasiraKyodo(ii) = ml.KikakuIzeNamiSitu Then
                     weji = ii
-                ElseIf HasiraKyodo(ii) = KikakuIzeNamiSo Then
+                ElseIf HasiraKyodo(ii) = ml.KikakuIzeNamiSo Then
                     wejj = ii
-                ElseIf HasiraKyodo(ii) = KikakuIzeNamiKita Then
+                ElseIf HasiraKyodo(ii) = ml.KikakuIzeNamiKita Then
                     wejk = ii
                 End If
             Next
@@ -421,14 +421,14 @@ labelA1:
             Next
             Combo柱負担３径２階内等級1.Items.Add("")
 
-        ElseIf Combo柱負担３径２階内規格1.Text = KikakuW Then
+        ElseIf Combo柱負担３径２階内規格1.Text = ml.KikakuW Then
 
             For ii = 0 To 380 'カウント
-                If HasiraKyodo(ii) = KikakuWNamiSitu Then
+                If HasiraKyodo(ii) = ml.KikakuWNamiSitu Then
                     weji = ii
-                ElseIf HasiraKyodo(ii) = KikakuWNamiSo Then
+                ElseIf HasiraKyodo(ii) = ml.KikakuWNamiSo Then
                     wejj = ii
-                ElseIf HasiraKyodo(ii) = KikakuWNamiKita Then
+                ElseIf HasiraKyodo(ii) = ml.KikakuWNamiKita Then
                     wejk = ii
                 End If
             Next
@@ -443,14 +443,14 @@ labelA1:
             Next
             Combo柱負担３径２階内等級1.Items.Add("")
 
-        ElseIf Combo柱負担３径２階内規格1.Text = KikakuSDH Then
+        ElseIf Combo柱負担３径２階内規格1.Text = ml.KikakuSDH Then
 
             For ii = 0 To 380 'カウント
-                If HasiraKyodo(ii) = KikakuSDHNamiSitu Then
+                If HasiraKyodo(ii) = ml.KikakuSDHNamiSitu Then
                     weji = ii
-                ElseIf HasiraKyodo(ii) = KikakuSDHNamiSo Then
+                ElseIf HasiraKyodo(ii) = ml.KikakuSDHNamiSo Then
                     wejj = ii
-                ElseIf HasiraKyodo(ii) = KikakuSDHNamiKita Then
+                ElseIf HasiraKyodo(ii) = ml.KikakuSDHNamiKita Then
                     wejk = ii
                 End If
             Next
@@ -465,14 +465,14 @@ labelA1:
             Next
             Combo柱負担３径２階内等級1.Items.Add("")
 
-        ElseIf Combo柱負担３径２階内規格1.Text = KikakuHD Then
+        ElseIf Combo柱負担３径２階内規格1.Text = ml.KikakuHD Then
 
             For ii = 0 To 380 'カウント
-                If HasiraKyodo(ii) = KikakuHDNamiSitu Then
+                If HasiraKyodo(ii) = ml.KikakuHDNamiSitu Then
                     weji = ii
-                ElseIf HasiraKyodo(ii) = KikakuHDNamiSo Then
+                ElseIf HasiraKyodo(ii) = ml.KikakuHDNamiSo Then
                     wejj = ii
-                ElseIf HasiraKyodo(ii) = KikakuHDNamiKita Then
+                ElseIf HasiraKyodo(ii) = ml.KikakuHDNamiKita Then
                     wejk = ii
                 End If
             Next
@@ -603,7 +603,7 @@ labelA1:
                 ' Same stripping as the outer-post handler: four passes keep the text after the
                 ' fourth ShikakuB, and a missing delimiter leaves that pass unchanged.
                 For iii = 1 To 4 '0～3	列	樹種	当座	細長	低減	有効	負担
-                    sgijj = VB.Mid(sgijj, InStr(sgijj, ShikakuB) + 1)
+                    sgijj = VB.Mid(sgijj, InStr(sgijj, ml.ShikakuB) + 1)
                 Next iii
                 GoTo labelA1
 
@@ -611,7 +611,7 @@ labelA1:
 
         Next ii
 
-        Label柱負担３径２階内強度1.Text = HasiraK0
+        Label柱負担３径２階内強度1.Text = ml.HasiraK0
         Exit Sub
 
         'データがあった場合の表示

@@ -6,6 +6,7 @@ Imports ma
 
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
+    Private ikm As Boolean
 
     ''' <summary>
     ''' Runs the pre-print checks in order, and any failed check shows a message and returns. With
@@ -233,7 +234,7 @@ Partial Public Class maincad
             Me.TabControl1.Enabled = False
             Me.Panel印刷.Visible = True
 
-            teu()
+            AP終了チェック()
 
             ' This exit keeps the normal path from falling into the error handler below.
             Exit Sub
@@ -509,7 +510,7 @@ TaiyoSkip:
             End If
         End If
 
-        teu()
+        AP終了チェック()
 
         ' HozonCHK is checked again after the steps above, before the long calculation starts.
         If mh.HozonCHK = True Then
@@ -827,7 +828,7 @@ Shindogoto:
         GroupBox1.Enabled = False
         GroupBox2.Enabled = False
 
-        teu()
+        AP終了チェック()
 
         main_bord.Enabled = False
         ProgressBar進捗.Value = 0

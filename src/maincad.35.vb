@@ -18,64 +18,64 @@ Partial Public Class maincad
         ' Tags 1 to 20 map to columns A to T in order. Any other Tag leaves the label text
         ' unchanged.
         If sender.Tag = 1 Then
-            Label特殊壁仕様2.Text = 複数列事前説明.Ａ列
+            Label特殊壁仕様2.Text = ml.Ａ列
         End If
         If sender.Tag = 2 Then
-            Label特殊壁仕様2.Text = 複数列事前説明.Ｂ列
+            Label特殊壁仕様2.Text = ml.Ｂ列
         End If
         If sender.Tag = 3 Then
-            Label特殊壁仕様2.Text = 複数列事前説明.Ｃ列
+            Label特殊壁仕様2.Text = ml.Ｃ列
         End If
         If sender.Tag = 4 Then
-            Label特殊壁仕様2.Text = 複数列事前説明.Ｄ列
+            Label特殊壁仕様2.Text = ml.Ｄ列
         End If
         If sender.Tag = 5 Then
-            Label特殊壁仕様2.Text = 複数列事前説明.Ｅ列
+            Label特殊壁仕様2.Text = ml.Ｅ列
         End If
         If sender.Tag = 6 Then
-            Label特殊壁仕様2.Text = 複数列事前説明.Ｆ列
+            Label特殊壁仕様2.Text = ml.Ｆ列
         End If
         If sender.Tag = 7 Then
-            Label特殊壁仕様2.Text = 複数列事前説明.Ｇ列
+            Label特殊壁仕様2.Text = ml.Ｇ列
         End If
         If sender.Tag = 8 Then
-            Label特殊壁仕様2.Text = 複数列事前説明.Ｈ列
+            Label特殊壁仕様2.Text = ml.Ｈ列
         End If
         If sender.Tag = 9 Then
-            Label特殊壁仕様2.Text = 複数列事前説明.Ｉ列
+            Label特殊壁仕様2.Text = ml.Ｉ列
         End If
         If sender.Tag = 10 Then
-            Label特殊壁仕様2.Text = 複数列事前説明.Ｊ列
+            Label特殊壁仕様2.Text = ml.Ｊ列
         End If
         If sender.Tag = 11 Then
-            Label特殊壁仕様2.Text = 複数列事前説明.Ｋ列
+            Label特殊壁仕様2.Text = ml.Ｋ列
         End If
         If sender.Tag = 12 Then
-            Label特殊壁仕様2.Text = 複数列事前説明.Ｌ列
+            Label特殊壁仕様2.Text = ml.Ｌ列
         End If
         If sender.Tag = 13 Then
-            Label特殊壁仕様2.Text = 複数列事前説明.Ｍ列
+            Label特殊壁仕様2.Text = ml.Ｍ列
         End If
         If sender.Tag = 14 Then
-            Label特殊壁仕様2.Text = 複数列事前説明.Ｎ列
+            Label特殊壁仕様2.Text = ml.Ｎ列
         End If
         If sender.Tag = 15 Then
-            Label特殊壁仕様2.Text = 複数列事前説明.Ｏ列
+            Label特殊壁仕様2.Text = ml.Ｏ列
         End If
         If sender.Tag = 16 Then
-            Label特殊壁仕様2.Text = 複数列事前説明.Ｐ列
+            Label特殊壁仕様2.Text = ml.Ｐ列
         End If
         If sender.Tag = 17 Then
-            Label特殊壁仕様2.Text = 複数列事前説明.Ｑ列
+            Label特殊壁仕様2.Text = ml.Ｑ列
         End If
         If sender.Tag = 18 Then
-            Label特殊壁仕様2.Text = 複数列事前説明.Ｒ列
+            Label特殊壁仕様2.Text = ml.Ｒ列
         End If
         If sender.Tag = 19 Then
-            Label特殊壁仕様2.Text = 複数列事前説明.Ｓ列
+            Label特殊壁仕様2.Text = ml.Ｓ列
         End If
         If sender.Tag = 20 Then
-            Label特殊壁仕様2.Text = 複数列事前説明.Ｔ列
+            Label特殊壁仕様2.Text = ml.Ｔ列
         End If
         'ファイルの設定は無効にする
         ファイルToolStripMenuItem.Enabled = False
@@ -306,23 +306,23 @@ Partial Public Class maincad
     ''' not save.
     ''' </summary>
     Private Sub Button壁仕メモ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button壁仕メモ.Click
-        If MessageBox.Show(壁仕メモ保存確認一, 画面中央メッセージ, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
+        If MessageBox.Show(ml.壁仕メモ保存確認一, ml.画面中央メッセージ, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
             ' Bounds 0 to 1 give two elements, and only element 1 is filled. Whatever reads the
             ' file must use the same two-element Object array so that the binary layout matches.
             Dim tnomemo(1) As Object
             tchnn = FreeFile()
             ' The old file is deleted first because Binary mode does not truncate. A shorter memo
             ' written over a longer one would otherwise leave old bytes at the end.
-            If Dir(KihonFolder & 壁仕メモ保存名) <> "" Then
-                System.IO.File.Delete(KihonFolder & 壁仕メモ保存名)
+            If Dir(KihonFolder & ml.壁仕メモ保存名) <> "" Then
+                System.IO.File.Delete(KihonFolder & ml.壁仕メモ保存名)
             End If
             tnomemo(1) = Text壁仕メモ.Text
-            FileOpen(tchnn, KihonFolder & 壁仕メモ保存名, OpenMode.Binary, OpenAccess.Write)
+            FileOpen(tchnn, KihonFolder & ml.壁仕メモ保存名, OpenMode.Binary, OpenAccess.Write)
             FilePut(tchnn, tnomemo)
             ' There is no error handling, so if FileOpen or FilePut throws, the file number is not
             ' closed and the success message is not shown.
             FileClose(tchnn)
-            MessageBox.Show(壁仕メモ保存確認二, 格納, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show(ml.壁仕メモ保存確認二, ml.格納, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
 
 
@@ -338,8 +338,8 @@ Partial Public Class maincad
         Dim j As Integer
         For i = 0 To 19
             For j = 0 To 2
-                If InStr(CStr(KabeYoso(i, j)), 禁止文字一) > 0 OrElse InStr(CStr(KabeYoso(i, j)), 禁止文字二) > 0 Then
-                    MessageBox.Show(禁止文字警告, 警告, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                If InStr(CStr(KabeYoso(i, j)), ml.禁止文字一) > 0 OrElse InStr(CStr(KabeYoso(i, j)), ml.禁止文字二) > 0 Then
+                    MessageBox.Show(ml.禁止文字警告, ml.警告, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                     Exit Sub
                 End If
             Next
