@@ -3,6 +3,34 @@ Imports KabeChk6.ma
 
 Partial Public Class insatu
     Inherits Form
+    Private 印刷順4_2 As Integer
+    Private 印刷順4_1 As Integer
+    Private 印刷階順 As Integer
+    Private 縮尺 As Integer
+    Private 頁数 As Integer
+    Private KENKOKU_HAJI_FLG As Integer
+    Private 目次ページカウント As Double
+    Private SS(30) As Integer
+    Private 目次ページ数 As Integer
+    Private 表紙印刷順 As Integer
+    Private 印刷順3 As Integer
+    Private 吹抜けChk As Boolean
+    Private 平面描画Chk As Boolean
+    Private 区画描画Chk As Boolean
+    Private KENKOKU_SETUGO_COUNT As Integer
+    Private KENKOKU_HAJI_SEQ As Integer
+    Private KENKOKU_SETUGO_FLG As Boolean
+    Private SETUGO_NASHI As Single
+    Private 改ページ_縮尺 As Single
+    Private 金物描画Chk As Boolean
+    Private 耐風描画Chk As Boolean
+    Private KabeSyurui As String
+    Private Lrw(3) As Integer
+    Private Lrh(3) As Integer
+    Private Lrw2(3) As Integer
+    Private Lrh2(3) As Integer
+    Private 平面図印刷順 As Boolean
+    Private 柱数Ｘ As Integer
 
     ''' <summary>
     ''' Called by PrintDocument1 once per page. All progress lives in form-level fields that

@@ -12,9 +12,9 @@ Partial Public Class insatu
         Dim printPrevCtl As ToolStrip
         ' The print button is disabled again on every page so it stays off while the preview
         ' renders.
-        printPrevCtl = TryCast(PrintPreviewDialog1.Controls(pNewName(0)), ToolStrip)
+        printPrevCtl = TryCast(PrintPreviewDialog1.Controls(ml.obb()), ToolStrip)
         If Not (printPrevCtl Is Nothing) Then
-            printPrevCtl.Items(pNewName(1)).Enabled = False
+            printPrevCtl.Items(ml.obc()).Enabled = False
         End If
         WZPGPG()
         On Error GoTo ERR0
@@ -71,21 +71,21 @@ Partial Public Class insatu
 
         ' The exit key is checked only after the page is drawn. It closes the form and ends the
         ' application.
-        If p対話.終了ｷｰVal Then
+        If mh.stuvwxy Then
             Me.Close()
             AP終了Chk = True
             Application.Exit()
         End If
         Return
 ERR0:
-        MessageBox.Show(sErrmsg, TDB, MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
+        MessageBox.Show(ml.sErrmsg, ml.TDB, MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
     End Sub
 
     Private Sub PrintDocument2_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument3.PrintPage
         Dim printPrevCtl As ToolStrip
-        printPrevCtl = TryCast(PrintPreviewDialog1.Controls(pNewName(0)), ToolStrip)
+        printPrevCtl = TryCast(PrintPreviewDialog1.Controls(ml.obb()), ToolStrip)
         If Not (printPrevCtl Is Nothing) Then
-            printPrevCtl.Items(pNewName(1)).Enabled = False
+            printPrevCtl.Items(ml.obc()).Enabled = False
         End If
         ' When Check直下率 is ticked, only the 壁率計算書図面 pages print and every other set is skipped.
         If Check直下率.Checked Then
@@ -97,7 +97,7 @@ ERR0:
         Do
             Select Case bpj
                 Case 31
-                    If p対話.終了ｷｰVal Then
+                    If mh.stuvwxy Then
                         Me.Close()
                         AP終了Chk = True
                         Application.Exit()
@@ -123,7 +123,7 @@ ERR0:
 
         Loop
 
-        If p対話.終了ｷｰVal Then
+        If mh.stuvwxy Then
             Me.Close()
             AP終了Chk = True
             Application.Exit()
@@ -143,7 +143,7 @@ ERR0:
         Exit Sub
 NOZU:
         If Not (printPrevCtl Is Nothing) Then
-            printPrevCtl.Items(pNewName(1)).Enabled = False
+            printPrevCtl.Items(ml.obc()).Enabled = False
         End If
         Call pICON2(e.Graphics)
         Call WZPGP()
@@ -190,7 +190,7 @@ NOZU:
         e.HasMorePages = True : Exit Sub
 平面図:
         If Not (printPrevCtl Is Nothing) Then
-            printPrevCtl.Items(pNewName(1)).Enabled = False
+            printPrevCtl.Items(ml.obc()).Enabled = False
         End If
 
         bph = 2
@@ -250,7 +250,7 @@ NOZU:
         e.HasMorePages = True : Exit Sub
 金物図:
         If Not (printPrevCtl Is Nothing) Then
-            printPrevCtl.Items(pNewName(1)).Enabled = False
+            printPrevCtl.Items(ml.obc()).Enabled = False
         End If
         Call WZPGPK()
         Call pICON2(e.Graphics)
@@ -274,7 +274,7 @@ NOZU:
 
 壁率計算書図面:
         If Not (printPrevCtl Is Nothing) Then
-            printPrevCtl.Items(pNewName(1)).Enabled = False
+            printPrevCtl.Items(ml.obc()).Enabled = False
         End If
         Call p計算書1(e.Graphics)
         Call WZPGP()
@@ -293,7 +293,7 @@ NOZU:
         bpn = bpn + 1
         e.HasMorePages = True : Exit Sub
 ERR1:
-        MessageBox.Show(sErrmsg, TDB, MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
+        MessageBox.Show(ml.sErrmsg, ml.TDB, MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
     End Sub
 
 End Class

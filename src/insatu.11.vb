@@ -1,5 +1,9 @@
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
+    Private brotak As Single
+    Private myhyoji As Boolean
+    Private situmei_hyoji As Single
+    Private CrntNum4 As Object
 
     ''' <summary>
     ''' Draws every area of the floor selected by CrntNum4 onto aa in four passes: axis-aligned
@@ -9,6 +13,10 @@ Partial Public Class insatu
     ''' to LineCount; columns 1 to 4 hold a line's two end points and column 5 its area text.
     ''' </summary>
     Private Sub d(ByVal aa As Graphics)
+        Dim hyozi As String
+        Dim tenzure4(4) As Object
+        Dim hissu4(4) As Object
+        Dim kaitenXY(3, 1) As Object
         Dim xx, yy As Single
         ' Rows 1 to 30 hold one vertex each and row 0 stays unused. Columns 1 and 2 hold x and y;
         ' the other columns are not used.

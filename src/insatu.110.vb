@@ -4,6 +4,7 @@ Option Explicit On
 Imports VB = Microsoft.VisualBasic
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
+    Private bt縮小印刷 As Integer
 
     ''' <summary>
     ''' Shared by four buttons; sender.Tag picks the action: 1 previews PrintDocument1 in portrait,
@@ -11,6 +12,29 @@ Partial Public Class insatu
     ''' Strict Off the Tag comparisons are late-bound.
     ''' </summary>
     Private Sub Buttonプレビュー_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Buttonキャンセル.Click, Buttonプレビュー.Click, ButtonプレビューＡ３.Click, Buttonプレビュー床.Click
+        Dim st軸組Ｘ方向Ｙ名 As Double
+        Dim st通芯名 As Object
+        Dim bt軸組整合性 As Boolean
+        Dim st軸組Ｘ方向番号 As Integer
+        Dim bt軸組 As Boolean
+        Dim bt建築士Ver As Integer
+        Dim st日付印字 As String
+        Dim bt印刷縮小 As Single
+        Dim bt画面延長 As Boolean
+        Dim bt印刷開始位置X As Single
+        Dim bt印刷開始位置Y As Single
+        Dim bt印刷サイズX As Single
+        Dim bt印刷サイズY As Single
+        Dim bt印刷部数 As Double
+        Dim bt立面改行1 As Integer
+        Dim bt立面改行2 As Integer
+        Dim bt立面改行3 As Integer
+        Dim bt立面改行4 As Integer
+        Dim bt印刷参照通芯 As Integer
+        Dim st参照通芯 As Integer
+        Dim st立面根太隠し As Boolean
+        Dim bt壁量計算書整合性 As Integer
+        Dim bt伏図割付寸法注意(30) As Integer
         Dim sin As Integer
         Dim Paper As System.Drawing.Printing.PaperSize
         Dim q As Integer

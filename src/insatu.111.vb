@@ -34,10 +34,10 @@ Partial Public Class insatu
             GamiNAme = 給紙SUBList.Items(SubLocation).ToString
             ' Only one character is skipped at the start marker's position. If the start marker is
             ' absent, InStr gives 0 and the whole text is kept.
-            GamiNAme = Mid(GamiNAme, InStr(GamiNAme, Common.Texts.PaperSourceNameStart()) + 1)
+            GamiNAme = Mid(GamiNAme, InStr(GamiNAme, ml.Kamisa()) + 1)
             ' The end marker must occur in the remaining text; the name is everything before its
             ' first occurrence.
-            GamiNAme = Strings.Left(GamiNAme, InStr(GamiNAme, Common.Texts.PaperSourceNameEnd()) - 1)
+            GamiNAme = Strings.Left(GamiNAme, InStr(GamiNAme, ml.Kaminama()) - 1)
             GamiNAme = Trim(GamiNAme)
             Combo給紙.Items.Add(GamiNAme)
 
@@ -540,7 +540,7 @@ Partial Public Class insatu
                 ' brl is 0 when unchecked and 1 when checked. The label text and colours follow
                 ' it.
                 brl = 0
-                Label印刷方法.Text = Common.Texts.PrintMethodText1()
+                Label印刷方法.Text = ml.get_insatuho()
                 Label印刷方法.ForeColor = Color.White
                 Label印刷方法.BackColor = Color.Teal
                 Check性能床倍率.ForeColor = Color.White
@@ -549,7 +549,7 @@ Partial Public Class insatu
                 Check床倍率印刷.BackColor = Color.Teal
             Else
                 brl = 1
-                Label印刷方法.Text = Common.Texts.PrintMethodText2()
+                Label印刷方法.Text = ml.get_insatuhojika()
                 Label印刷方法.ForeColor = Color.Black
                 Label印刷方法.BackColor = Color.White
                 Check性能床倍率.ForeColor = Color.Black
@@ -699,8 +699,8 @@ Partial Public Class insatu
 
         ' Characters outside KeyCharMin to KeyCharMax are suppressed unless they equal one of the
         ' two allowed characters.
-        If ab.KeyChar < Common.Texts.KeyCharMin() Or ab.KeyChar > Common.Texts.KeyCharMax() Then
-            If ab.KeyChar <> Common.Texts.KeyCharAllowed1() And ab.KeyChar <> Common.Texts.KeyCharAllowed2() Then
+        If ab.KeyChar < ml.kfb() Or ab.KeyChar > ml.kfc() Then
+            If ab.KeyChar <> ml.kfd() And ab.KeyChar <> ml.kfe() Then
                 ' Setting Handled keeps the character out of the text box.
                 ab.Handled = True
             End If

@@ -47,7 +47,7 @@ Partial Public Class insatu
         For j = 1 To ma.mh.LineCount
             If ma.mh.CadData(j, 0) = 8 Then       'CAD図形データの種類ｱ が 8:'レイヤーならば
                 '<'レイヤー名をリストボックス4に追加
-                ListBox4.Items.Add(ma.mh.CadData(j, 2) + 500000 & Form1.textUtil.FieldSeparator() & (400000 - (ma.mh.CadData(j, 1) + 200000)) & Form1.textUtil.FieldSeparator() & Val(ma.mh.CadData(j, 9)) & Form1.textUtil.FieldSeparator() & Val(ma.mh.CadData(j, 10)) & Form1.textUtil.FieldSeparator() & Val(ma.mh.CadData(j, 11)))
+                ListBox4.Items.Add(ma.mh.CadData(j, 2) + 500000 & ml.FieldSeparator() & (400000 - (ma.mh.CadData(j, 1) + 200000)) & ml.FieldSeparator() & Val(ma.mh.CadData(j, 9)) & ml.FieldSeparator() & Val(ma.mh.CadData(j, 10)) & ml.FieldSeparator() & Val(ma.mh.CadData(j, 11)))
             End If
         Next
         If ListBox4.Items.Count <= 0 Then Exit Sub
@@ -59,16 +59,16 @@ Partial Public Class insatu
             btomoji = ListBox4.Items(j).ToString
 
             ' Column 2 was listed plus 500000; subtracting 500000 restores it.
-            btData(j, 0) = Val(Left(btomoji, InStr(btomoji, Form1.textUtil.FieldSeparator()) - 1)) - 500000
-            btomoji = Mid(btomoji, InStr(btomoji, Form1.textUtil.FieldSeparator()) + 1)
+            btData(j, 0) = Val(Strings.Left(btomoji, InStr(btomoji, ml.FieldSeparator()) - 1)) - 500000
+            btomoji = Mid(btomoji, InStr(btomoji, ml.FieldSeparator()) + 1)
             ' Column 1 was stored as 400000-(v+200000), that is 200000-v, so subtracting from
             ' 200000 gives v back; v=30 is listed as 199970.
-            btData(j, 1) = 200000 - Val(Left(btomoji, InStr(btomoji, Form1.textUtil.FieldSeparator()) - 1))
-            btomoji = Mid(btomoji, InStr(btomoji, Form1.textUtil.FieldSeparator()) + 1)
-            btData(j, 2) = Left(btomoji, InStr(btomoji, Form1.textUtil.FieldSeparator()) - 1)
-            btomoji = Mid(btomoji, InStr(btomoji, Form1.textUtil.FieldSeparator()) + 1)
-            btData(j, 3) = Left(btomoji, InStr(btomoji, Form1.textUtil.FieldSeparator()) - 1)
-            btomoji = Mid(btomoji, InStr(btomoji, Form1.textUtil.FieldSeparator()) + 1)
+            btData(j, 1) = 200000 - Val(Strings.Left(btomoji, InStr(btomoji, ml.FieldSeparator()) - 1))
+            btomoji = Mid(btomoji, InStr(btomoji, ml.FieldSeparator()) + 1)
+            btData(j, 2) = Strings.Left(btomoji, InStr(btomoji, ml.FieldSeparator()) - 1)
+            btomoji = Mid(btomoji, InStr(btomoji, ml.FieldSeparator()) + 1)
+            btData(j, 3) = Strings.Left(btomoji, InStr(btomoji, ml.FieldSeparator()) - 1)
+            btomoji = Mid(btomoji, InStr(btomoji, ml.FieldSeparator()) + 1)
             btData(j, 4) = btomoji
         Next
 

@@ -7,6 +7,8 @@ Partial Public Class insatu
     ''' in an upside-down coordinate space so that it reads upright.
     ''' </summary>
     Private Sub bwk(ByVal aa As System.Drawing.Graphics)
+        Dim Mukix(4) As Object
+        Dim Mukiy(4) As Object
         Dim L, i As Integer  '作画用補助変数
         Dim Lx(4), Mx(3), My(3) As Integer
 

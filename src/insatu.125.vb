@@ -1,5 +1,6 @@
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
+    Private KankyoSettei_ALLName(415) As Object
 
     Dim tmpbun() As Object
     Dim tmpcnt As Object
@@ -44,7 +45,7 @@ Partial Public Class insatu
 
     Private Sub Check性能表示印刷_CheckedChanged_0_(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check性能表示印刷.CheckedChanged
         If Check性能表示印刷.Checked Then
-            Check性能表示印刷.Text = Check0345
+            Check性能表示印刷.Text = ml.Check0345
             Check性能表示印刷.BackColor = Color.FromArgb(192, 255, 255)
             ' Checking turns on only the enabled sub-options, but unchecking clears all seven.
             If Check性能水平構面.Enabled Then Check性能水平構面.Checked = True
@@ -55,7 +56,7 @@ Partial Public Class insatu
             If Check性能胴差通し柱.Enabled Then Check性能胴差通し柱.Checked = True
             If Check性能床倍率.Enabled Then Check性能床倍率.Checked = True
         Else
-            Check性能表示印刷.Text = Check0344
+            Check性能表示印刷.Text = ml.Check0344
             Check性能表示印刷.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
             Check性能水平構面.Checked = False
             Check性能床区画.Checked = False
@@ -90,7 +91,7 @@ Partial Public Class insatu
         tmpcnt = 0
         If yusen1 = "" Then Exit Sub
 
-        txtpath = tmppath & Check0715
+        txtpath = tmppath & ml.Check0715
 
         ' The note goes through a file and LineInput, so it is split at its own line breaks first.
         FileOpen(1, txtpath, OpenMode.Output)
@@ -114,7 +115,7 @@ Partial Public Class insatu
         Loop
 
         FileClose(1)
-        IO.File.Delete(tmppath & Check0715)
+        IO.File.Delete(tmppath & ml.Check0715)
 
         i = 0
         j = 0

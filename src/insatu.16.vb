@@ -248,7 +248,7 @@ Partial Public Class insatu
     ''' application exits.
     ''' </summary>
     Private Sub tay()
-        If InStr(mozicode, nsq()) > 0 Then
+        If InStr(mozicode, ml.nsq()) > 0 Then
             mozicode = ""
         Else
             Me.Close()

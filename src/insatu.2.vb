@@ -2,6 +2,10 @@ Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 
     Private Sub bun(ByVal aa As System.Object, ByVal ab As System.EventArgs) Handles MyBase.Load
+        Dim txt材料表内容(103) As String
+        Dim txt伏図内容(103) As String
+        Dim txt壁量充足率(102) As String
+        Dim txt充足率(102) As String
         Dim cc As Integer
         Dim attr12Ari As Integer = 0
         Dim attr13Ari As Integer = 0
@@ -30,9 +34,9 @@ Partial Public Class insatu
 
         PrintPreviewDialog1.Icon = Me.Icon
 
-        filesei.InsatuFormChk = True '印刷モード中に印刷画面開いた時、各処理を行わない為。
+        mh.InsatuFormChk = True '印刷モード中に印刷画面開いた時、各処理を行わない為。
 
-        Label7.Text = get_syuturyoku()
+        Label7.Text = ml.get_syuturyoku()
 
         bqd = False
         bqe = True
@@ -54,7 +58,7 @@ Partial Public Class insatu
 
 
         If maincad.Radio枠組壁工法.Checked = True Then
-            Check壁量係数計算.Text = get_kabeeyh()
+            Check壁量係数計算.Text = ml.get_kabeeyh()
         End If
 
         If Kaidate = 0 Then  '１階建てのみの時
@@ -79,7 +83,7 @@ Partial Public Class insatu
         ' The performance floor-ratio box is highlighted only when the seismic or wind grade
         ' is above 1.
         If Check床倍率印刷.Checked = False Then
-            Label印刷方法.Text = get_insatuho() '伏図壁側印刷
+            Label印刷方法.Text = ml.get_insatuho() '伏図壁側印刷
             Label印刷方法.ForeColor = Color.White
             Label印刷方法.BackColor = Color.Teal
             If TaiSinTokyu > 1 Or TaiHuTokyu > 1 Then Check性能床倍率.ForeColor = Color.White
@@ -88,7 +92,7 @@ Partial Public Class insatu
             Check床倍率印刷.ForeColor = Color.White
             Check床倍率印刷.BackColor = Color.Teal
         Else
-            Label印刷方法.Text = get_insatuhojika() '伏図床倍率両側印刷
+            Label印刷方法.Text = ml.get_insatuhojika() '伏図床倍率両側印刷
             Label印刷方法.ForeColor = Color.Black
             Label印刷方法.BackColor = Color.White
             Check性能床倍率.ForeColor = Color.Black
@@ -112,13 +116,13 @@ Partial Public Class insatu
         If btj = 3 Then Radio原点右上.Checked = True
         If btj = 4 Then Radio原点右下.Checked = True
         '軸組柱負担面積図の分担
-        If KankyoSettei(415) = get_ichibu() Then
+        If KankyoSettei(415) = ml.get_ichibu() Then
             Radio柱負担一部.Checked = True
         Else
             Radio柱負担全部.Checked = True
         End If
 
-        If KankyoSettei(416) = get_ichi() Then
+        If KankyoSettei(416) = ml.get_ichi() Then
             Check柱小径数式有.Checked = True
         Else
             Check柱小径数式有.Checked = False
@@ -321,18 +325,18 @@ ichiran1:
         ''txt材料表内容,txt伏図内容
         For cc = 0 To 2
 
-            txt材料表内容(cc) = get_nasi()
-            txt伏図内容(cc) = get_nasi()
+            txt材料表内容(cc) = ml.get_nasi()
+            txt伏図内容(cc) = ml.get_nasi()
             txt材料表内容(cc + 3) = ""
             txt伏図内容(cc + 3) = ""
         Next cc
 
-        txt材料表内容(6) = get_nasi()
-        txt伏図内容(6) = get_nasi()
+        txt材料表内容(6) = ml.get_nasi()
+        txt伏図内容(6) = ml.get_nasi()
         txt材料表内容(7) = ""
         txt伏図内容(7) = ""
-        txt材料表内容(8) = get_nasi()
-        txt伏図内容(8) = get_nasi()
+        txt材料表内容(8) = ml.get_nasi()
+        txt伏図内容(8) = ml.get_nasi()
         txt材料表内容(9) = ""
         txt伏図内容(9) = ""
 
@@ -345,7 +349,7 @@ ichiran1:
             End If
         Next
 
-        txt材料表内容(8) = get_sinndan()
+        txt材料表内容(8) = ml.get_sinndan()
 
         hyojiRitu = 10
         kaiMoji = ""
@@ -353,7 +357,7 @@ ichiran1:
             If HituyoKabeRyoX(cc + 1) > SumKabeRyoX1(cc + 1) Then
                 ' Once any floor is short the status stays "mada"; a later floor never resets
                 ' it.
-                txt材料表内容(8) = get_mada()
+                txt材料表内容(8) = ml.get_mada()
             End If
             ' This is provided over required wall amount, truncated (not rounded) to two
             ' decimals. Provided 12.345 and required 10 give Fix(123.45)/100 = 1.23. hyojiRitu
@@ -363,17 +367,17 @@ ichiran1:
             ' The comparison is strict, so on a tie the lower floor keeps the label.
             If hyojiRitu > ritu Then
                 hyojiRitu = ritu
-                If cc = 0 Then kaiMoji = get_1()
-                If cc = 1 Then kaiMoji = get_2()
-                If cc = 2 Then kaiMoji = get_3()
+                If cc = 0 Then kaiMoji = ml.get_1()
+                If cc = 1 Then kaiMoji = ml.get_2()
+                If cc = 2 Then kaiMoji = ml.get_3()
             End If
         Next
-        txt材料表内容(9) = Format(hyojiRitu, get_fomat()) & kaiMoji
+        txt材料表内容(9) = Format(hyojiRitu, ml.get_fomat()) & kaiMoji
 
 
         '-------------------------------------
 
-        txt材料表内容(0) = get_sinndan()
+        txt材料表内容(0) = ml.get_sinndan()
         hyojiRitu = -1
         kaiMoji = ""
         For cc = 0 To Kaidate
@@ -382,7 +386,7 @@ ichiran1:
             ' 0.3012 gives Fix(30.12 + 0.9) = 31, so 0.31; 0.3009 gives Fix(30.99) = 30, so
             ' 0.30.
             If Fix(HensinRituX(cc + 1) * 100 + 0.9) / 100 > KyoyoHensinRitu Then
-                txt材料表内容(0) = get_mada()
+                txt材料表内容(0) = ml.get_mada()
             End If
             ' The largest eccentricity is picked on the raw value, and the rounding is applied
             ' once to the winner afterwards. Starting at -1 means any non-negative value
@@ -390,20 +394,20 @@ ichiran1:
             If hyojiRitu < HensinRituX(cc + 1) Then
 
                 hyojiRitu = HensinRituX(cc + 1)
-                If cc = 0 Then kaiMoji = get_1()
-                If cc = 1 Then kaiMoji = get_2()
-                If cc = 2 Then kaiMoji = get_3()
+                If cc = 0 Then kaiMoji = ml.get_1()
+                If cc = 1 Then kaiMoji = ml.get_2()
+                If cc = 2 Then kaiMoji = ml.get_3()
             End If
         Next
         hyojiRitu = Fix(hyojiRitu * 100 + 0.9) / 100
-        txt材料表内容(3) = Format(hyojiRitu, get_fomat()) & kaiMoji
+        txt材料表内容(3) = Format(hyojiRitu, ml.get_fomat()) & kaiMoji
 
         ' The balance (side ratio) check runs only when the X eccentricity does not pass;
         ' otherwise indexes 1 and 4 keep their defaults.
-        If txt材料表内容(0) = get_sinndan() Then
+        If txt材料表内容(0) = ml.get_sinndan() Then
 
         Else
-            txt材料表内容(1) = get_sinndan()
+            txt材料表内容(1) = ml.get_sinndan()
 
 
             hyojiRitu = 2
@@ -441,67 +445,67 @@ ichiran1:
                 ' are 1 or more the ratio is ignored.
                 If JusokuKabeRitu(cc + 1, 1) < 0.5 And (JusokuRituX(cc + 1, 0) < 1 _
                      Or JusokuRituX(cc + 1, 1) < 1) Then
-                    txt材料表内容(1) = get_mada()
+                    txt材料表内容(1) = ml.get_mada()
                     ' Floor 1 overwrites the text and upper floors append to it, so it lists
                     ' every failing floor in order.
-                    If cc = 0 Then txt材料表内容(4) = get_1()
-                    If cc = 1 Then txt材料表内容(4) = txt材料表内容(4) & get_2()
-                    If cc = 2 Then txt材料表内容(4) = txt材料表内容(4) & get_3()
+                    If cc = 0 Then txt材料表内容(4) = ml.get_1()
+                    If cc = 1 Then txt材料表内容(4) = txt材料表内容(4) & ml.get_2()
+                    If cc = 2 Then txt材料表内容(4) = txt材料表内容(4) & ml.get_3()
                 End If
             Next cc
         End If
 
 
         '------------------------------------
-        txt伏図内容(8) = get_sinndan()
+        txt伏図内容(8) = ml.get_sinndan()
         hyojiRitu = 10
         kaiMoji = ""
         For cc = 0 To Kaidate
 
             If HituyoKabeRyoY(cc + 1) > SumKabeRyoY1(cc + 1) Then
-                txt伏図内容(8) = get_mada()
+                txt伏図内容(8) = ml.get_mada()
             End If
             ritu = Fix(SumKabeRyoY1(cc + 1) * 100 / HituyoKabeRyoY(cc + 1)) / 100
             If hyojiRitu > ritu Then
                 hyojiRitu = ritu
-                If cc = 0 Then kaiMoji = get_1()
-                If cc = 1 Then kaiMoji = get_2()
-                If cc = 2 Then kaiMoji = get_3()
+                If cc = 0 Then kaiMoji = ml.get_1()
+                If cc = 1 Then kaiMoji = ml.get_2()
+                If cc = 2 Then kaiMoji = ml.get_3()
             End If
         Next
-        txt伏図内容(9) = Format(hyojiRitu, get_fomat()) & kaiMoji
+        txt伏図内容(9) = Format(hyojiRitu, ml.get_fomat()) & kaiMoji
 
         '-------
 
 
-        txt伏図内容(0) = get_sinndan()
+        txt伏図内容(0) = ml.get_sinndan()
         hyojiRitu = -1
         kaiMoji = ""
         For cc = 0 To Kaidate
             If Fix(HensinRituY(cc + 1) * 100 + 0.9) / 100 > KyoyoHensinRitu Then
-                txt伏図内容(0) = get_mada()
+                txt伏図内容(0) = ml.get_mada()
             End If
             If hyojiRitu < HensinRituY(cc + 1) Then
 
                 hyojiRitu = HensinRituY(cc + 1)
-                If cc = 0 Then kaiMoji = get_1()
-                If cc = 1 Then kaiMoji = get_2()
-                If cc = 2 Then kaiMoji = get_3()
+                If cc = 0 Then kaiMoji = ml.get_1()
+                If cc = 1 Then kaiMoji = ml.get_2()
+                If cc = 2 Then kaiMoji = ml.get_3()
             End If
         Next
         hyojiRitu = Fix(hyojiRitu * 100 + 0.9) / 100
-        txt伏図内容(3) = Format(hyojiRitu, get_fomat()) & kaiMoji
+        txt伏図内容(3) = Format(hyojiRitu, ml.get_fomat()) & kaiMoji
 
-        If (txt材料表内容(0) = get_sinndan() And txt伏図内容(0) = get_sinndan()) Then
+        If (txt材料表内容(0) = ml.get_sinndan() And txt伏図内容(0) = ml.get_sinndan()) Then
 
             Check壁率比.Checked = False
         End If
 
         ' The Y balance check likewise runs only when the Y eccentricity does not pass.
-        If txt伏図内容(0) = get_sinndan() Then
+        If txt伏図内容(0) = ml.get_sinndan() Then
 
         Else
-            txt伏図内容(1) = get_sinndan()
+            txt伏図内容(1) = ml.get_sinndan()
             hyojiRitu = 2
             kaiMoji = ""
 
@@ -526,11 +530,11 @@ ichiran1:
 
                 If JusokuKabeRitu(cc + 1, 0) < 0.5 And (JusokuRituY(cc + 1, 0) < 1 _
               Or JusokuRituY(cc + 1, 1) < 1) Then
-                    txt伏図内容(1) = get_mada()
+                    txt伏図内容(1) = ml.get_mada()
 
-                    If cc = 0 Then txt伏図内容(4) = get_1()
-                    If cc = 1 Then txt伏図内容(4) = txt伏図内容(4) & get_2()
-                    If cc = 2 Then txt伏図内容(4) = txt伏図内容(4) & get_3()
+                    If cc = 0 Then txt伏図内容(4) = ml.get_1()
+                    If cc = 1 Then txt伏図内容(4) = txt伏図内容(4) & ml.get_2()
+                    If cc = 2 Then txt伏図内容(4) = txt伏図内容(4) & ml.get_3()
 
 
                 End If
@@ -545,7 +549,7 @@ muy:
 
         ' Any font other than the two supported ones falls back to the get_mincho() value.
         ' Setting 67 is updated as well, so the fallback is saved.
-        If InsatuFont <> get_mincho() And InsatuFont <> get_topgothic() Then InsatuFont = get_mincho() : KankyoSettei(67) = get_mincho()
+        If InsatuFont <> ml.get_mincho() And InsatuFont <> ml.get_topgothic() Then InsatuFont = ml.get_mincho() : KankyoSettei(67) = ml.get_mincho()
 
 
         ' YTori tracks the smallest column-9 value among rows with column 0 = 2 and column 7 =
@@ -656,8 +660,8 @@ muy:
             End If
 
             For cc = 0 To 1
-                txt壁量充足率(cc) = get_nasi()
-                txt充足率(cc) = get_nasi()
+                txt壁量充足率(cc) = ml.get_nasi()
+                txt充足率(cc) = ml.get_nasi()
                 txt壁量充足率(cc + 2) = ""
                 txt充足率(cc + 2) = ""
             Next cc
@@ -671,82 +675,82 @@ muy:
                 End If
             Next
 
-            txt壁量充足率(0) = get_sinndan()
+            txt壁量充足率(0) = ml.get_sinndan()
 
             hyojiRitu = 10
             kaiMoji = ""
             For cc = 0 To Kaidate
                 If Seino_HituyoKabeRyoX(cc + 1) > Seino_SumKabeRyoX(cc + 1) Then
-                    txt壁量充足率(0) = get_mada()
+                    txt壁量充足率(0) = ml.get_mada()
                 End If
                 ritu = Fix(Seino_SumKabeRyoX(cc + 1) * 100 / Seino_HituyoKabeRyoX(cc + 1)) / 100
                 If hyojiRitu > ritu Then
                     hyojiRitu = ritu
-                    If cc = 0 Then kaiMoji = get_水1()
-                    If cc = 1 Then kaiMoji = get_水2()
-                    If cc = 2 Then kaiMoji = get_水3()
+                    If cc = 0 Then kaiMoji = ml.get_水1()
+                    If cc = 1 Then kaiMoji = ml.get_水2()
+                    If cc = 2 Then kaiMoji = ml.get_水3()
                 End If
             Next
-            txt壁量充足率(2) = Format(hyojiRitu, get_fomat()) & kaiMoji
+            txt壁量充足率(2) = Format(hyojiRitu, ml.get_fomat()) & kaiMoji
 
 
             '-------------------------------------
 
-            txt壁量充足率(1) = get_sinndan()
+            txt壁量充足率(1) = ml.get_sinndan()
             hyojiRitu = -1
             kaiMoji = ""
             For cc = 0 To Kaidate
                 If Fix(Seino_HensinRituX(cc + 1) * 100 + 0.9) / 100 > KyoyoHensinRitu Then
-                    txt壁量充足率(1) = get_mada()
+                    txt壁量充足率(1) = ml.get_mada()
                 End If
                 If hyojiRitu < Seino_HensinRituX(cc + 1) Then
 
                     hyojiRitu = Seino_HensinRituX(cc + 1)
-                    If cc = 0 Then kaiMoji = get_水1()
-                    If cc = 1 Then kaiMoji = get_水2()
-                    If cc = 2 Then kaiMoji = get_水3()
+                    If cc = 0 Then kaiMoji = ml.get_水1()
+                    If cc = 1 Then kaiMoji = ml.get_水2()
+                    If cc = 2 Then kaiMoji = ml.get_水3()
                 End If
             Next
             hyojiRitu = Fix(hyojiRitu * 100 + 0.9) / 100
-            txt壁量充足率(3) = Format(hyojiRitu, get_fomat()) & kaiMoji
+            txt壁量充足率(3) = Format(hyojiRitu, ml.get_fomat()) & kaiMoji
 
             '------------------------------------
-            txt充足率(0) = get_sinndan()
+            txt充足率(0) = ml.get_sinndan()
             hyojiRitu = 10
             kaiMoji = ""
             For cc = 0 To Kaidate
                 If Seino_HituyoKabeRyoY(cc + 1) > Seino_SumKabeRyoY(cc + 1) Then
-                    txt充足率(0) = get_mada()
+                    txt充足率(0) = ml.get_mada()
                 End If
                 ritu = Fix(Seino_SumKabeRyoY(cc + 1) * 100 / Seino_HituyoKabeRyoY(cc + 1)) / 100
                 If hyojiRitu > ritu Then
                     hyojiRitu = ritu
-                    If cc = 0 Then kaiMoji = get_水1()
-                    If cc = 1 Then kaiMoji = get_水2()
-                    If cc = 2 Then kaiMoji = get_水3()
+                    If cc = 0 Then kaiMoji = ml.get_水1()
+                    If cc = 1 Then kaiMoji = ml.get_水2()
+                    If cc = 2 Then kaiMoji = ml.get_水3()
                 End If
             Next
-            txt充足率(2) = Format(hyojiRitu, get_fomat()) & kaiMoji
+            txt充足率(2) = Format(hyojiRitu, ml.get_fomat()) & kaiMoji
 
 
             '-------
-            txt充足率(1) = get_sinndan()
+            txt充足率(1) = ml.get_sinndan()
             hyojiRitu = -1
             kaiMoji = ""
             For cc = 0 To Kaidate
                 If Fix(Seino_HensinRituY(cc + 1) * 100 + 0.9) / 100 > KyoyoHensinRitu Then
-                    txt充足率(1) = get_mada()
+                    txt充足率(1) = ml.get_mada()
                 End If
                 If hyojiRitu < Seino_HensinRituY(cc + 1) Then
 
                     hyojiRitu = Seino_HensinRituY(cc + 1)
-                    If cc = 0 Then kaiMoji = get_水1()
-                    If cc = 1 Then kaiMoji = get_水2()
-                    If cc = 2 Then kaiMoji = get_水3()
+                    If cc = 0 Then kaiMoji = ml.get_水1()
+                    If cc = 1 Then kaiMoji = ml.get_水2()
+                    If cc = 2 Then kaiMoji = ml.get_水3()
                 End If
             Next
             hyojiRitu = Fix(hyojiRitu * 100 + 0.9) / 100
-            txt充足率(3) = Format(hyojiRitu, get_fomat()) & kaiMoji
+            txt充足率(3) = Format(hyojiRitu, ml.get_fomat()) & kaiMoji
 
 
         End If
@@ -817,10 +821,10 @@ junn:
         End If
         If KeisanHoho = 11 And 建物重量選択Chk = True Then
 
-            Check地震時壁量係数.Text = get_khoka4()
+            Check地震時壁量係数.Text = ml.get_khoka4()
 
         Else
-            Check地震時壁量係数.Text = get_kkho4()
+            Check地震時壁量係数.Text = ml.get_kkho4()
 
         End If
 
@@ -860,13 +864,13 @@ msh:
             If HituyoKabeRyoX(2 + 0) > Seino_SumKabeRyoX(2) Then
 
                 '２階の壁量が不足です。
-                MessageBox.Show(get_Ｘ2階耐力壁量不足します(), get_info(), MessageBoxButtons.OK _
+                MessageBox.Show(ml.get_Ｘ2階耐力壁量不足します(), ml.get_info(), MessageBoxButtons.OK _
                 , MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
             End If
 
             If HituyoKabeRyoY(2 + 0) > Seino_SumKabeRyoY(2) Then
                 '２階の壁量が不足です
-                MessageBox.Show(get_Ｙ2階耐力壁量不足します(), get_info(), MessageBoxButtons.OK _
+                MessageBox.Show(ml.get_Ｙ2階耐力壁量不足します(), ml.get_info(), MessageBoxButtons.OK _
                 , MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
 
 
@@ -874,12 +878,12 @@ msh:
         End If
 
         If HituyoKabeRyoX(1) > Seino_SumKabeRyoX(1) Then
-            MessageBox.Show(get_Ｘ1階耐力壁量不足します(), get_info(), MessageBoxButtons.OK _
+            MessageBox.Show(ml.get_Ｘ1階耐力壁量不足します(), ml.get_info(), MessageBoxButtons.OK _
                , MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
         End If
         If HituyoKabeRyoY(1) > Seino_SumKabeRyoY(1) Then
             '１階の壁量が不足です。
-            MessageBox.Show(get_Ｙ1階耐力壁量不足します(), get_info(), MessageBoxButtons.OK _
+            MessageBox.Show(ml.get_Ｙ1階耐力壁量不足します(), ml.get_info(), MessageBoxButtons.OK _
             , MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
         End If
 
@@ -890,10 +894,10 @@ msh:
         ' bearing-wall spec list, but only for 軸組工法.
         For cc = 1 To LineCount
             btv = CadData(cc, 10)
-            If CadData(cc, 0) = 4 And btv = get_tokusyukabe() _
+            If CadData(cc, 0) = 4 And btv = ml.get_tokusyukabe() _
              And Val(CadData(cc, 15)) > 0 Then
                 Check特殊壁仕様一覧.Enabled = True
-            ElseIf CadData(cc, 0) = 4 And btv <> get_tokusyukabe() AndAlso maincad.Radio軸組工法.Checked = True Then
+            ElseIf CadData(cc, 0) = 4 And btv <> ml.get_tokusyukabe() AndAlso maincad.Radio軸組工法.Checked = True Then
                 Check耐力壁仕様一覧.Enabled = True
 
             End If
@@ -901,7 +905,7 @@ msh:
         Next cc
         ' The copies box is set only here, so an early Exit Sub leaves it at the empty string
         ' from above.
-        Text印刷部数.Text = get_ichi()
+        Text印刷部数.Text = ml.get_ichi()
 
 
         ' Blue marks the pages affected by reduced-margin printing; disabled items keep their
@@ -969,17 +973,17 @@ msh:
 
 
         '据え置き
-        Dim ts10 As ToolStrip = TryCast(PrintPreviewDialog1.Controls(get_toolstripname()), ToolStrip)
+        Dim ts10 As ToolStrip = TryCast(PrintPreviewDialog1.Controls(ml.get_toolstripname()), ToolStrip)
         ' TryCast gives Nothing when the control is missing or is not a ToolStrip, and the
         ' step is then skipped.
         If Not ts10 Is Nothing Then
 
-            ts10.Items(get_toolstripitem()).Enabled = False
+            ts10.Items(ml.get_toolstripitem()).Enabled = False
         End If
-        Dim ts11 As ToolStrip = TryCast(PrintPreviewDialog1.Controls(get_toolstripname()), ToolStrip)
+        Dim ts11 As ToolStrip = TryCast(PrintPreviewDialog1.Controls(ml.get_toolstripname()), ToolStrip)
         If Not ts11 Is Nothing Then
 
-            ts11.Items(get_toolstripitem()).Enabled = False
+            ts11.Items(ml.get_toolstripitem()).Enabled = False
 
 
         End If
@@ -1001,7 +1005,7 @@ msh:
             ' used.
             If tyokaFusoku = 1 AndAlso maincad.Radio軸組工法.Checked = True Then
 
-                MessageBox.Show(get_直下率説明(), get_note(), _
+                MessageBox.Show(ml.get_直下率説明(), ml.get_note(), _
                     MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
 
@@ -1146,10 +1150,10 @@ msh:
 jin:
 
         If syoriFlag = 1 Then '印刷中プレビュー時は表示しない
-            MessageBox.Show(get_Ｋ2_印刷データがありません(), get_info(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.get_Ｋ2_印刷データがありません(), ml.get_info(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
         Else
             '準備中データ　印刷エラーが異常中かも
-            MessageBox.Show(get_Ｋ2_印刷が異常中かもしれません(), get_info(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(ml.get_Ｋ2_印刷が異常中かもしれません(), ml.get_info(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
         End If
         Me.Close()
         Exit Sub

@@ -12,6 +12,7 @@ Partial Public Class insatu
     Private OutStr As String
 
     Private Sub Kasutim1(ByVal g As Graphics)
+        Dim w As Integer
 
         Dim MyData(4) As Single
         Dim myFontSize As Single = 9
@@ -59,10 +60,10 @@ Partial Public Class insatu
         If 拡大率 = 1.4 Then
             myFontSize = Fix(myFontSize / 1.4)
         End If
-        If InsatuFont = CommonConst.FontGoth Then
-            myFont = New Font(CommonConst.FontRyumin, myFontSize, FontStyle.Regular)
+        If InsatuFont = ml.Ό() Then
+            myFont = New Font(ml.kty(), myFontSize, FontStyle.Regular)
         Else
-            myFont = New Font(CommonConst.FontDefault, myFontSize, FontStyle.Regular)
+            myFont = New Font(ml.nri(), myFontSize, FontStyle.Regular)
         End If
 
         'XM　用
@@ -105,7 +106,7 @@ Partial Public Class insatu
         ' above must be drawn before this flip.
         g.ScaleTransform(1.0!, -1.0!) '文字反転
 
-        OutStr = CommonConst.YMNameBtm ' ”YM”
+        OutStr = ml.YMNameBtm ' ”YM”
 
         myStringSize = g.MeasureString(OutStr, myFont, 2000, Drawformat1)
         X座標 = -中心Y座標 + 150
@@ -157,7 +158,7 @@ Partial Public Class insatu
         MyData(4) = 中心X座標
         g.DrawLine(myPen, MyData(1), MyData(2), MyData(3), MyData(4))
         g.ScaleTransform(1.0!, -1.0!) '文字反転
-        OutStr = CommonConst.YMNameBtm
+        OutStr = ml.YMNameBtm
         myStringSize = g.MeasureString(OutStr, myFont, 2000, Drawformat1)
         X座標 = スパン4 - myStringSize.Width / 2.0!
         Y座標 = -中心X座標 + 50
@@ -191,10 +192,10 @@ Partial Public Class insatu
         If 拡大率 = 1.4 Then
             myFontSize = Fix(myFontSize / 1.4)
         End If
-        If InsatuFont = CommonConst.FontGoth Then
-            myFont = New Font(CommonConst.FontRyumin, myFontSize, FontStyle.Regular)
+        If InsatuFont = ml.Ό() Then
+            myFont = New Font(ml.kty(), myFontSize, FontStyle.Regular)
         Else
-            myFont = New Font(CommonConst.FontDefault, myFontSize, FontStyle.Regular)
+            myFont = New Font(ml.nri(), myFontSize, FontStyle.Regular)
         End If
 
 
@@ -202,19 +203,19 @@ Partial Public Class insatu
         ' between base-1000 and base-1800 centres at base-1400.
         g.ScaleTransform(1.0!, -1.0!) '文字反転
 
-        OutStr = CommonConst.Location ' ”位置”
+        OutStr = ml.Location ' ”位置”
         myStringSize = g.MeasureString(OutStr, myFont, 2000, Drawformat1)
         X座標 = -5050 - (myStringSize.Width / 2.0!)
         Y座標 = 中心X座標 + 1400 - myStringSize.Height / 2.0!
         g.DrawString(OutStr, myFont, mySS, X座標, Y座標)
 
-        OutStr = CommonConst.Depth ' ”深さ”
+        OutStr = ml.Depth ' ”深さ”
         myStringSize = g.MeasureString(OutStr, myFont, 4000, Drawformat1)
         X座標 = -2050 - (myStringSize.Width / 2.0!)
         Y座標 = 中心X座標 + 1400 - myStringSize.Height / 2.0!
         g.DrawString(OutStr, myFont, mySS, X座標, Y座標)
 
-        OutStr = CommonConst.ColumnRate ' ”柱断面率”
+        OutStr = ml.ColumnRate ' ”柱断面率”
         myStringSize = g.MeasureString(OutStr, myFont, 2000, Drawformat1)
         X座標 = -5050 - (myStringSize.Width / 2.0!)
         Y座標 = 中心X座標 + 2200 - myStringSize.Height / 2.0!
@@ -230,7 +231,7 @@ Partial Public Class insatu
         Y座標 = 中心X座標 + 2200 - myStringSize.Height / 2.0!
         g.DrawString(OutStr, myFont, mySS, X座標, Y座標)
 
-        OutStr = CommonConst.Weight ' "重量"
+        OutStr = ml.Weight ' "重量"
         myStringSize = g.MeasureString(OutStr, myFont, 2000, Drawformat1)
         X座標 = -5050 - (myStringSize.Width / 2.0!)
         Y座標 = 中心X座標 + 3000 - myStringSize.Height / 2.0!
@@ -258,19 +259,19 @@ Partial Public Class insatu
         ' This flip is never undone before returning, so on this path g leaves with y inverted,
         ' while the early exits leave it upright.
         g.ScaleTransform(1.0!, -1.0!) '文字反転
-        OutStr = CommonConst.Location '"位置"
+        OutStr = ml.Location '"位置"
         myStringSize = g.MeasureString(OutStr, myFont, 2000, Drawformat1)
         X座標 = 1550 - (myStringSize.Width / 2.0!)
         Y座標 = 中心X座標 + 1400 - myStringSize.Height / 2.0!
         g.DrawString(OutStr, myFont, mySS, X座標, Y座標)
 
-        OutStr = CommonConst.Depth '"深さ"
+        OutStr = ml.Depth '"深さ"
         myStringSize = g.MeasureString(OutStr, myFont, 4000, Drawformat1)
         X座標 = 4550 - (myStringSize.Width / 2.0!)
         Y座標 = 中心X座標 + 1400 - myStringSize.Height / 2.0!
         g.DrawString(OutStr, myFont, mySS, X座標, Y座標)
 
-        OutStr = CommonConst.TopSectionRate '"上部断面率"
+        OutStr = ml.TopSectionRate '"上部断面率"
         myStringSize = g.MeasureString(OutStr, myFont, 2000, Drawformat1)
         X座標 = 1550 - (myStringSize.Width / 2.0!)
         Y座標 = 中心X座標 + 2200 - myStringSize.Height / 2.0!
@@ -283,7 +284,7 @@ Partial Public Class insatu
         Y座標 = 中心X座標 + 2200 - myStringSize.Height / 2.0!
         g.DrawString(OutStr, myFont, mySS, X座標, Y座標)
 
-        OutStr = CommonConst.BottomSectionRate
+        OutStr = ml.BottomSectionRate
         myStringSize = g.MeasureString(OutStr, myFont, 2000, Drawformat1)
         X座標 = 1550 - (myStringSize.Width / 2.0!)
         Y座標 = 中心X座標 + 3000 - myStringSize.Height / 2.0!

@@ -38,10 +38,10 @@ Partial Public Class insatu
         MojiPrint = New Font(InsatuFont, VFontH, FontStyle.Regular)
         'タイトル印刷
         If TyokaHasiraY = 2 Then
-            Wkx1 = ΠВ()
+            Wkx1 = ml.ΠВ()
         End If
         If TyokaHasiraY = 3 Then
-            Wkx1 = ΠГ()
+            Wkx1 = ml.ΠГ()
         End If
 
         MojiSize = g.MeasureString(Wkx1, MojiPrint, 5000, format1)
@@ -92,14 +92,14 @@ Partial Public Class insatu
         ' the first row. Each later row adds 6.
         YKositu = W2 + 3
         'Y方向
-        Wkx1 = mnu()
+        Wkx1 = ml.mnu()
         MojiSize = g.MeasureString(Wkx1, MojiPrint, 3000, format1)
         MojiX = W1 - 57
         MojiY = YKositu - (MojiSize.Height / 2)
         g.DrawString(Wkx1, MojiPrint, Brushes.Black, MojiX, MojiY)
 
         ' The index is TyokaHasiraY - 1, so 2 reads element 1 and 3 reads element 2.
-        Wkx1 = ΠД() & Format(TyokaKabeRituX(TyokaHasiraY - 1), kfa)
+        Wkx1 = ml.ΠД() & Format(TyokaKabeRituX(TyokaHasiraY - 1), ml.kfa)
         ' Pads on the left to 10 characters. A string longer than 10 makes Space throw an
         ' ArgumentException.
         Wkx1 = Space(10 - Len(Wkx1)) & Wkx1
@@ -110,7 +110,7 @@ Partial Public Class insatu
         MojiY = YKositu - (MojiSize.Height / 2)
         g.DrawString(Wkx1, MojiPrint, Brushes.Black, MojiX, MojiY)
 
-        Wkx1 = ΠЕ() & Format(TyokaKabeRituY(TyokaHasiraY - 1), kfa)
+        Wkx1 = ml.ΠЕ() & Format(TyokaKabeRituY(TyokaHasiraY - 1), ml.kfa)
         Wkx1 = Space(10 - Len(Wkx1)) & Wkx1
         MojiSize = g.MeasureString(Wkx1, MojiPrint, 1000, format1)
         ' Ends at W1 + 20, in the same column as the X value.
@@ -118,13 +118,13 @@ Partial Public Class insatu
         MojiY = YKositu - (MojiSize.Height / 2)
         g.DrawString(Wkx1, MojiPrint, Brushes.Black, MojiX, MojiY)
         If maincad.Radio軸組工法.Checked Then
-            Wkx1 = mnk()
+            Wkx1 = ml.mnk()
             MojiSize = g.MeasureString(Wkx1, MojiPrint, 1000, format1)
             MojiX = W1 + 33
             MojiY = YKositu - (MojiSize.Height / 2)
             g.DrawString(Wkx1, MojiPrint, Brushes.Black, MojiX, MojiY)
 
-            Wkx1 = Format(TyokaHasiraRitu(TyokaHasiraY - 1), kfa)
+            Wkx1 = Format(TyokaHasiraRitu(TyokaHasiraY - 1), ml.kfa)
             Wkx1 = Space(10 - Len(Wkx1)) & Wkx1
             MojiSize = g.MeasureString(Wkx1, MojiPrint, 1000, format1)
             ' Ends at W1 + 81, inside the column that starts at W1 + 63.
@@ -134,13 +134,13 @@ Partial Public Class insatu
 
 
             YKositu = YKositu + 6
-            Wkx1 = ΠЖ()
+            Wkx1 = ml.ΠЖ()
             MojiSize = g.MeasureString(Wkx1, MojiPrint, 1000, format1)
             MojiX = W1 - 57
             MojiY = YKositu - (MojiSize.Height / 2)
             g.DrawString(Wkx1, MojiPrint, Brushes.Black, MojiX, MojiY)
 
-            Wkx1 = ΠЗ()
+            Wkx1 = ml.ΠЗ()
             MojiSize = g.MeasureString(Wkx1, MojiPrint, 1000, format1)
             MojiX = W1 - 25
             MojiY = YKositu - (MojiSize.Height / 2)
@@ -148,50 +148,50 @@ Partial Public Class insatu
 
 
             YKositu = YKositu + 6
-            Wkx1 = ΠИ()
+            Wkx1 = ml.ΠИ()
             MojiSize = g.MeasureString(Wkx1, MojiPrint, 1000, format1)
             MojiX = W1 - 57
             MojiY = YKositu - (MojiSize.Height / 2)
             g.DrawString(Wkx1, MojiPrint, Brushes.Black, MojiX, MojiY)
 
-            Wkx1 = ΠЙ()
+            Wkx1 = ml.ΠЙ()
             MojiSize = g.MeasureString(Wkx1, MojiPrint, 1000, format1)
             MojiX = W1 - 25
             MojiY = YKositu - (MojiSize.Height / 2)
             g.DrawString(Wkx1, MojiPrint, Brushes.Black, MojiX, MojiY)
 
-            Wkx1 = ΠК()
+            Wkx1 = ml.ΠК()
             MojiSize = g.MeasureString(Wkx1, MojiPrint, 1000, format1)
             MojiX = W1 + 33
             MojiY = YKositu - (MojiSize.Height / 2)
             g.DrawString(Wkx1, MojiPrint, Brushes.Black, MojiX, MojiY)
 
-            Wkx1 = ΠЛ()
+            Wkx1 = ml.ΠЛ()
             MojiSize = g.MeasureString(Wkx1, MojiPrint, 1000, format1)
             MojiX = W1 + 65
             MojiY = YKositu - (MojiSize.Height / 2)
             g.DrawString(Wkx1, MojiPrint, Brushes.Black, MojiX, MojiY)
 
             YKositu = YKositu + 6
-            Wkx1 = ΠМ()
+            Wkx1 = ml.ΠМ()
             MojiSize = g.MeasureString(Wkx1, MojiPrint, 1000, format1)
             MojiX = W1 - 57
             MojiY = YKositu - (MojiSize.Height / 2)
             g.DrawString(Wkx1, MojiPrint, Brushes.Black, MojiX, MojiY)
 
-            Wkx1 = ΠН()
+            Wkx1 = ml.ΠН()
             MojiSize = g.MeasureString(Wkx1, MojiPrint, 1000, format1)
             MojiX = W1 - 25
             MojiY = YKositu - (MojiSize.Height / 2)
             g.DrawString(Wkx1, MojiPrint, Brushes.Black, MojiX, MojiY)
 
-            Wkx1 = ΠО()
+            Wkx1 = ml.ΠО()
             MojiSize = g.MeasureString(Wkx1, MojiPrint, 1000, format1)
             MojiX = W1 + 33
             MojiY = YKositu - (MojiSize.Height / 2)
             g.DrawString(Wkx1, MojiPrint, Brushes.Black, MojiX, MojiY)
 
-            Wkx1 = ΠП()
+            Wkx1 = ml.ΠП()
             MojiSize = g.MeasureString(Wkx1, MojiPrint, 1000, format1)
             MojiX = W1 + 65
             MojiY = YKositu - (MojiSize.Height / 2)
@@ -199,38 +199,38 @@ Partial Public Class insatu
         Else
             ' With no column ratio, the right half of the first row takes the two labels that the
             ' other branch prints at the start of its second row.
-            Wkx1 = ΠЖ()
+            Wkx1 = ml.ΠЖ()
             MojiSize = g.MeasureString(Wkx1, MojiPrint, 1000, format1)
             MojiX = W1 + 33
             MojiY = YKositu - (MojiSize.Height / 2)
             g.DrawString(Wkx1, MojiPrint, Brushes.Black, MojiX, MojiY)
 
-            Wkx1 = ΠЗ()
+            Wkx1 = ml.ΠЗ()
             MojiSize = g.MeasureString(Wkx1, MojiPrint, 1000, format1)
             MojiX = W1 + 65
             MojiY = YKositu - (MojiSize.Height / 2)
             g.DrawString(Wkx1, MojiPrint, Brushes.Black, MojiX, MojiY)
 
             YKositu = YKositu + 6
-            Wkx1 = ΠК()
+            Wkx1 = ml.ΠК()
             MojiSize = g.MeasureString(Wkx1, MojiPrint, 1000, format1)
             MojiX = W1 - 57
             MojiY = YKositu - (MojiSize.Height / 2)
             g.DrawString(Wkx1, MojiPrint, Brushes.Black, MojiX, MojiY)
 
-            Wkx1 = ΠЛ()
+            Wkx1 = ml.ΠЛ()
             MojiSize = g.MeasureString(Wkx1, MojiPrint, 1000, format1)
             MojiX = W1 - 25
             MojiY = YKositu - (MojiSize.Height / 2)
             g.DrawString(Wkx1, MojiPrint, Brushes.Black, MojiX, MojiY)
 
-            Wkx1 = ΠО()
+            Wkx1 = ml.ΠО()
             MojiSize = g.MeasureString(Wkx1, MojiPrint, 1000, format1)
             MojiX = W1 + 33
             MojiY = YKositu - (MojiSize.Height / 2)
             g.DrawString(Wkx1, MojiPrint, Brushes.Black, MojiX, MojiY)
 
-            Wkx1 = ΠП()
+            Wkx1 = ml.ΠП()
             MojiSize = g.MeasureString(Wkx1, MojiPrint, 1000, format1)
             MojiX = W1 + 65
             MojiY = YKositu - (MojiSize.Height / 2)

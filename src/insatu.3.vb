@@ -72,30 +72,30 @@ Partial Public Class insatu
         ' 左上に印刷する---------------------------------------------------------------------
 
         Dim StrArray As String = ""
-        StrArray = StrSoftName() & Mid(VERSION, 5)
+        StrArray = ml.Λҹ() & Mid(mh.VERSION, 5)
 
         ' A zero or non-numeric StrComboBox6 gives Val = 0, so the title has no prefix.
         If Val(StrComboBox6) = 0 Then
-            StrVersion = StrTitle() & StrArray & VERSIONSUB & StrTitleEnd()
+            StrVersion = ml.nsp() & StrArray & VERSIONSUB & ml.mfo()
         Else
-            StrVersion = StrComboBox6 & StrTitle2() & StrArray & VERSIONSUB & StrTitleEnd()
+            StrVersion = StrComboBox6 & ml.ΛҺ() & StrArray & VERSIONSUB & ml.mfo()
         End If
 
         ' Only methods 11 and 12 add a structure note. A 建物重量選択3Chk value outside 1 to 3 adds
         ' nothing.
         If KeisanHoho = 11 Then
             If 建物重量選択Chk = True Then
-                StrVersion = StrVersion & StrKouzou1()
+                StrVersion = StrVersion & ml.Λһ()
             Else
-                StrVersion = StrVersion & StrKouzou2()
+                StrVersion = StrVersion & ml.ΛӘ()
             End If
         ElseIf KeisanHoho = 12 Then
             If 建物重量選択3Chk = 1 Then
-                StrVersion = StrVersion & StrDabo1()
+                StrVersion = StrVersion & ml.Λә()
             ElseIf 建物重量選択3Chk = 2 Then
-                StrVersion = StrVersion & StrDabo2()
+                StrVersion = StrVersion & ml.ΛӨ()
             ElseIf 建物重量選択3Chk = 3 Then
-                StrVersion = StrVersion & StrDabo3()
+                StrVersion = StrVersion & ml.Λө()
             End If
         End If
 
@@ -124,7 +124,7 @@ Partial Public Class insatu
         If PrintMicrochk = 1 Then
             If Komoku(7) <> "" Then
 
-                StrVersion = StrKomoku7() & Komoku(7)
+                StrVersion = ml.sne() & Komoku(7)
                 sF = PLeft
                 If PaperBairitsu = 1.4 Then
                     sf2 = PTop + 1
@@ -137,7 +137,7 @@ Partial Public Class insatu
 
 
             If Komoku(4) <> "" Then
-                StrVersion = StrKomoku4() & Komoku(4)
+                StrVersion = ml.snf() & Komoku(4)
 
                 ' When Komoku(7) is empty, Komoku(4) moves up into its row so no blank line is
                 ' left.
@@ -169,11 +169,11 @@ Partial Public Class insatu
 
             FontSize0 = 72
 
-            FontMS0 = New System.Drawing.Font(StrSukashiFont(), FontSize0, FontStyle.Bold)
+            FontMS0 = New System.Drawing.Font(ml.Ό(), FontSize0, FontStyle.Bold)
 
             ''サイズを計算
 
-            SukashiMoji = StrSukashi1()
+            SukashiMoji = ml.sng()
 
             ' The 5000 mm width limit keeps the 72 pt text from wrapping, so the measured size is
             ' one line.
@@ -206,11 +206,11 @@ Partial Public Class insatu
         Else
 
             FontSize0 = 72
-            FontMS0 = New System.Drawing.Font(StrSukashiFont(), FontSize0, FontStyle.Bold)
+            FontMS0 = New System.Drawing.Font(ml.Ό(), FontSize0, FontStyle.Bold)
 
             ''サイズを計算
 
-            SukashiMoji = StrSukashi2()
+            SukashiMoji = ml.nsq()
 
             sriz = g.MeasureString(SukashiMoji, FontMS0, 5000, sFormat)
 
@@ -251,35 +251,35 @@ Partial Public Class insatu
             ' The counter jumps to a stored page start only when that value is larger, so page
             ' numbers never move backwards.
             If PrintKoji = 31 And Check平面図.Checked = True And Prints(1) > 0 And Prints(1) > StairSS Then
-                StrVersion = StrPageHead() & Prints(1)
+                StrVersion = ml.nsy() & Prints(1)
 
                 StairSS = Prints(1)
 
             ElseIf PrintKoji = 32 And Check金物一覧表.Checked = True And Check平面図金物.Checked = True And Prints(30) + 1 > 0 And Prints(30) + 1 > StairSS Then
 
-                StrVersion = StrPageHead() & Prints(30) + 1
+                StrVersion = ml.nsy() & Prints(30) + 1
 
                 StairSS = Prints(30) + 1
 
             ElseIf PrintKoji = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked = True And Prints(30) + 1 > 0 And Prints(30) + 1 > StairSS Then
 
-                StrVersion = StrPageHead() & Prints(30) + 1
+                StrVersion = ml.nsy() & Prints(30) + 1
 
                 StairSS = Prints(30) + 1
 
             ElseIf Check表紙.Checked = True Then
-                StrVersion = StrPageHead() & StairSS
+                StrVersion = ml.nsy() & StairSS
             ElseIf Fix(Val(Text印刷開始番号.Text)) <= 0 Then
-                StrVersion = StrPageHead() & StairSS
+                StrVersion = ml.nsy() & StairSS
             Else
                 ' The start number offsets the counter, e.g. StairSS = 1 and start 5 prints 5.
-                StrVersion = StrPageHead() & StairSS + Fix(Val(Text印刷開始番号.Text)) - 1
+                StrVersion = ml.nsy() & StairSS + Fix(Val(Text印刷開始番号.Text)) - 1
             End If
 
             StairSS = StairSS + 1
 
             If Check頁印刷中央下.Checked = True Then
-                StrVersion = StrVersion & StrPageTail()
+                StrVersion = StrVersion & ml.nsz()
                 sriz = g.MeasureString(StrVersion, FontMS0, 1000, sFormat)
 
                 ' Centred number: half its width is taken off PLeft+90, or PLeft+180 on the wider
@@ -404,9 +404,9 @@ Partial Public Class insatu
         End If
 
         If Radio柱負担一部.Checked = True Then
-            KankyoSettei(415) = StrHashiraIchibu()
+            KankyoSettei(415) = ml.StrHashiraIchibu()
         Else
-            KankyoSettei(415) = StrHashiraSubete()
+            KankyoSettei(415) = ml.StrHashiraSubete()
         End If
 
 

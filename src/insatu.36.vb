@@ -44,27 +44,27 @@ Partial Public Class insatu
         End If
         Dim words As String = ""
         ' Mid from position 5 drops the first four characters of VERSION.
-        words = STR建物部材データ() + Mid(VERSION, 5)
+        words = ml.Λҹ() + Mid(mh.VERSION, 5)
         ' Val returns 0 for blank or non-numeric text too, so those cases take the KanaTyu prefix.
         If Val(bsv) = 0 Then
-            btv = KanaTyu() + words + VERSIONSUB + bldkaku()
+            btv = ml.nsp() + words + VERSIONSUB + ml.mfo()
         Else
-            btv = bsv & spc() & words & VERSIONSUB & bldkaku()
+            btv = bsv & ml.ΛҺ() & words & VERSIONSUB & ml.mfo()
         End If
         '２０２２．０５．１６参照倍率表示
         If KeisanHoho = 11 Then
             If 建物重量選択Chk = True Then
-                btv = btv & STR建物重量選択Chk0()
+                btv = btv & ml.Λһ()
             Else
-                btv = btv & STR建物重量選択Chk1()
+                btv = btv & ml.ΛӘ()
             End If
         ElseIf KeisanHoho = 12 Then
             If 建物重量選択3Chk = 1 Then
-                btv = btv & STR建物重量選択Chk2()
+                btv = btv & ml.Λә()
             ElseIf 建物重量選択3Chk = 2 Then
-                btv = btv & STR建物重量選択Chk3()
+                btv = btv & ml.ΛӨ()
             ElseIf 建物重量選択3Chk = 3 Then
-                btv = btv & STR建物重量選択Chk4()
+                btv = btv & ml.Λө()
             End If
         End If
 
@@ -94,7 +94,7 @@ Partial Public Class insatu
         ' The extra rows only print when btp is 1; each is skipped when its Komoku entry is empty.
         If btp = 1 Then
             If Komoku(7) <> "" Then
-                btv = STR伏図符号() & Komoku(7)
+                btv = ml.sne() & Komoku(7)
                 Cx = PLeft
                 If bto = 1.4 Then
                     Cy = PTop + 1
@@ -106,7 +106,7 @@ Partial Public Class insatu
             End If
 
             If Komoku(4) <> "" Then
-                btv = STR伏図条件() & Komoku(4)
+                btv = ml.snf() & Komoku(4)
                 ' The condition row moves down one row only when the Komoku(7) row was printed, so
                 ' no gap is left.
                 If Komoku(7) <> "" Then
@@ -134,9 +134,9 @@ Partial Public Class insatu
         End If
         If bto = 1.4 Then
             Size = 72 ' フォントサイズ
-            font = New Font(透かしフォント名(), Size, FontStyle.Bold)
+            font = New Font(ml.Ό(), Size, FontStyle.Bold)
 
-            btw = 柱記号凡例項目()
+            btw = ml.sng()
             ' The watermark is centred on x = 205 mm and repeated five times, 50 mm apart, from
             ' PTop + 40 to PTop + 240.
             rectF1 = aa.MeasureString(btw, font, 5000, sf)
@@ -159,10 +159,10 @@ Partial Public Class insatu
             aa.DrawString(btw, font, System.Drawing.Brushes.Gray, Cx, Cy)
         Else
             Size = 72 ' フォントサイズ
-            font = New Font(透かしフォント名(), Size, FontStyle.Bold)
+            font = New Font(ml.Ό(), Size, FontStyle.Bold)
 
             ' With bto other than 1.4 the watermark text changes and is centred on x = 105 mm.
-            btw = 柱記号凡例項目縦()
+            btw = ml.nsq()
             rectF1 = aa.MeasureString(btw, font, 5000, sf)
             Cx = 105 - (rectF1.Width) / 2
             Cy = PTop + 40 - rectF1.Height / 2
@@ -193,29 +193,29 @@ Partial Public Class insatu
             ' A stored page number from bth is used only when it is above the running counter btg,
             ' so numbers never go backwards; btg then jumps to it.
             If bpj = 31 And Check平面図.Checked = True And bth(1) > 0 And bth(1) > btg Then
-                btv = STr表紙() & bth(1)
+                btv = ml.nsy() & bth(1)
                 btg = bth(1)
                 '２０１９．６．９x
             ElseIf bpj = 32 And Check金物一覧表.Checked = True And Check平面図金物.Checked = True And bth(30) + 1 > 0 And bth(30) + 1 > btg Then
-                btv = STr表紙() & bth(30) + 1
+                btv = ml.nsy() & bth(30) + 1
                 btg = bth(30) + 1
             ElseIf bpj = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked = True And bth(30) + 1 > 0 And bth(30) + 1 > btg Then
-                btv = STr表紙() & bth(30) + 1
+                btv = ml.nsy() & bth(30) + 1
                 btg = bth(30) + 1
             ElseIf Check表紙.Checked = True Then
-                btv = STr表紙() & btg
+                btv = ml.nsy() & btg
             ElseIf Fix(Val(Text印刷開始番号.Text)) <= 0 Then
-                btv = STr表紙() & btg
+                btv = ml.nsy() & btg
 
             Else
                 ' Offset by the start number: btg 3 with start 5 prints 7.
-                btv = STr表紙() & btg + (Fix(Val(Text印刷開始番号.Text))) - 1
+                btv = ml.nsy() & btg + (Fix(Val(Text印刷開始番号.Text))) - 1
 
             End If
             ' btg advances once per header drawn, whichever branch set the text.
             btg = btg + 1
             If Check頁印刷中央下.Checked = True Then 'チェックされているとき
-                btv = btv + ST帳票出力_計算書()
+                btv = btv + ml.nsz()
 
                 rectF1 = aa.MeasureString(btv, font, 1000, sf)
                 If bto = 1 Then
@@ -263,13 +263,13 @@ Partial Public Class insatu
         font = New Font(InsatuFont, Size, FontStyle.Regular)
 
         If bpn = 1 Then
-            btv = 柱符号記号頁1()
+            btv = ml.柱符号記号頁1()
         End If
         If bpn = 2 Then
-            btv = 柱符号記号頁2()
+            btv = ml.柱符号記号頁2()
         End If
         If bpn = 3 Then
-            btv = 柱符号記号頁3()
+            btv = ml.柱符号記号頁3()
         End If
         rectF1 = aa.MeasureString(btv, font, 2000, sf)
         ' Centred within a 170 mm width and rounded to whole millimetres.

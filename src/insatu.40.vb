@@ -1,8 +1,11 @@
 Partial Public Class insatu
     Inherits Form
+    Private pstr As String
 
     '　  面積表の印刷（耐火）
     Private Sub W(ByVal g As Graphics)
+        Dim tenkyokuLimit As Single
+        Dim cc As Single
         ' Draws the floor-area table for level bpn at tenkyokuLimit, then its subtotal and
         ' summary rows, then an optional ventilation table. tenkyokuLimit, cc, pstr, bst, bsu
         ' and bpn are all written here. Table rows are 3 page units apart.
@@ -88,9 +91,9 @@ L1:
         stSize = 12
         stFont = New Font(mh.InsatuFont, stSize, FontStyle.Regular)
 
-        If bpn = 1 Then pstr = ms_Renamed.ΠΗ
-        If bpn = 2 Then pstr = ms_Renamed.ΠΘ
-        If bpn = 3 Then pstr = ms_Renamed.ΠΙ
+        If bpn = 1 Then pstr = ml.ΠΗ
+        If bpn = 2 Then pstr = ml.ΠΘ
+        If bpn = 3 Then pstr = ml.ΠΙ
 
         ms = g.MeasureString(pstr, stFont, 1000, sf)
         ' The title is centred in 180 units, so a 40-unit-wide title starts at PLeft + 70.
@@ -114,7 +117,7 @@ L1:
         tenkyokuLimit = tenkyokuLimit + 3
 
         '短辺
-        pstr = ms_Renamed.ΞΌ
+        pstr = ml.ΞΌ
         ms = g.MeasureString(pstr, stFont, 1000, sf)
         ' Headers are right-aligned on the data column stops (23, 46, 74, 94, 115, 138, 161).
         ' They are centred vertically on tenkyokuLimit by subtracting half their height.
@@ -122,44 +125,44 @@ L1:
         cy = tenkyokuLimit - (ms.Height / 2)
         g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
         '長辺
-        pstr = ms_Renamed.ΞΎ
+        pstr = ml.ΞΎ
         ms = g.MeasureString(pstr, stFont, 1000, sf)
         cx = mh.PLeft + 46 - ms.Width
         cy = tenkyokuLimit - (ms.Height / 2)
         g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
 
-        pstr = ms_Renamed.ΠΚ
+        pstr = ml.ΠΚ
         ms = g.MeasureString(pstr, stFont, 1000, sf)
         cx = mh.PLeft + 74 - ms.Width
         cy = tenkyokuLimit - (ms.Height / 2)
         g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
         '単位重量
-        pstr = ms_Renamed.ΠΛ
+        pstr = ml.ΠΛ
         ms = g.MeasureString(pstr, stFont, 1000, sf)
         cx = mh.PLeft + 94 - ms.Width
         cy = tenkyokuLimit - (ms.Height / 2)
         g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
 
         '重量(N)
-        pstr = ms_Renamed.ΠΜ
+        pstr = ml.ΠΜ
         ms = g.MeasureString(pstr, stFont, 1000, sf)
         cx = mh.PLeft + 115 - ms.Width
         cy = tenkyokuLimit - (ms.Height / 2)
         g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
 
-        pstr = ms_Renamed.ΠΞ
+        pstr = ml.ΠΞ
         ms = g.MeasureString(pstr, stFont, 1000, sf)
         cx = mh.PLeft + 138 - ms.Width
         cy = tenkyokuLimit - (ms.Height / 2)
         g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
 
-        pstr = ms_Renamed.ΠΟ
+        pstr = ml.ΠΟ
         ms = g.MeasureString(pstr, stFont, 1000, sf)
         cx = mh.PLeft + 161 - ms.Width
         cy = tenkyokuLimit - (ms.Height / 2)
         g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
         '部材
-        pstr = ms_Renamed.ΠΠ
+        pstr = ml.ΠΠ
         ms = g.MeasureString(pstr, stFont, 1000, sf)
         ' The member column is left-aligned at 163, just right of the last numeric column's
         ' edge at 161.
@@ -195,7 +198,7 @@ L1:
                 If mh.YukaSyuturyokuData1(pc, 5) = 2 Then
                     ' Dimensions are stored in thousandths of the printed figure, so 3640
                     ' prints from 3.64.
-                    pstr = Format(mh.YukaSyuturyokuData1(pc, 0) / 1000, ms_Renamed.neh)   '上弦長
+                    pstr = Format(mh.YukaSyuturyokuData1(pc, 0) / 1000, ml.neh)   '上弦長
                     ' This left-pads to 10 characters. A formatted value longer than 10 gives
                     ' Space a negative count and raises.
                     pstr = Space(10 - Len(pstr)) & pstr
@@ -206,7 +209,7 @@ L1:
                     cy = tenkyokuLimit + ((pc - KaisuGaku) * 3)
                     g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
 
-                    pstr = Format(mh.YukaSyuturyokuData1(pc, 1) / 1000, ms_Renamed.neh)   '下弦長
+                    pstr = Format(mh.YukaSyuturyokuData1(pc, 1) / 1000, ml.neh)   '下弦長
                     pstr = Space(10 - Len(pstr)) & pstr
                     ms = g.MeasureString(pstr, stFont, 1000, sf)
                     cx = mh.PLeft + 46 - ms.Width
@@ -217,19 +220,19 @@ L1:
                     ' The note for a type-10 row prints only when column 2 holds a value;
                     ' 99999999 there means none.
                     If mh.YukaSyuturyokuData1(pc, 2) < 99999999 Then
-                        If InStr(mh.YukaSyuturyokuData1(pc, 8), ms_Renamed.nrj) > 0 Then
+                        If InStr(mh.YukaSyuturyokuData1(pc, 8), ml.nrj) > 0 Then
                             ' The note uses 6-point type, and the font returns to 9 points
                             ' before the dimensions.
                             stSize = 6
                             stFont = New Font(mh.InsatuFont, stSize, FontStyle.Regular)
-                            pstr = ms_Renamed.ΞΑ & mh.MaxKoyaTakasa(1)
+                            pstr = ml.ΞΑ & mh.MaxKoyaTakasa(1)
                             cx = mh.PLeft + 1
                             cy = tenkyokuLimit + ((pc - KaisuGaku) * 3) + 1
                             g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
-                        ElseIf InStr(mh.YukaSyuturyokuData1(pc, 8), ms_Renamed.ppl) > 0 Then
+                        ElseIf InStr(mh.YukaSyuturyokuData1(pc, 8), ml.ppl) > 0 Then
                             stSize = 6
                             stFont = New Font(mh.InsatuFont, stSize, FontStyle.Regular)
-                            pstr = ms_Renamed.ΠΡ & mh.TaiyoPmenseki & ms_Renamed.puo
+                            pstr = ml.ΠΡ & mh.TaiyoPmenseki & ml.puo
                             cx = mh.PLeft + 1
                             cy = tenkyokuLimit + ((pc - KaisuGaku) * 3) + 1
                             g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
@@ -237,14 +240,14 @@ L1:
                     End If
                     stSize = 9
                     stFont = New Font(mh.InsatuFont, stSize, FontStyle.Regular)
-                    pstr = Format(mh.YukaSyuturyokuData1(pc, 0) / 1000, ms_Renamed.neh)   '上弦長
+                    pstr = Format(mh.YukaSyuturyokuData1(pc, 0) / 1000, ml.neh)   '上弦長
                     pstr = Space(10 - Len(pstr)) & pstr
                     ms = g.MeasureString(pstr, stFont, 1000, sf)
                     cx = mh.PLeft + 23 - ms.Width
                     cy = tenkyokuLimit + ((pc - KaisuGaku) * 3)
                     g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
 
-                    pstr = Format(mh.YukaSyuturyokuData1(pc, 1) / 1000, ms_Renamed.neh)   '下弦長
+                    pstr = Format(mh.YukaSyuturyokuData1(pc, 1) / 1000, ml.neh)   '下弦長
                     pstr = Space(10 - Len(pstr)) & pstr
                     ms = g.MeasureString(pstr, stFont, 1000, sf)
                     cx = mh.PLeft + 46 - ms.Width
@@ -268,14 +271,14 @@ L1:
                 End If
 
                 If mh.YukaSyuturyokuData2(pc, 5) = 2 Then
-                    pstr = Format(mh.YukaSyuturyokuData2(pc, 0) / 1000, ms_Renamed.neh)   '上弦長
+                    pstr = Format(mh.YukaSyuturyokuData2(pc, 0) / 1000, ml.neh)   '上弦長
                     pstr = Space(10 - Len(pstr)) & pstr
                     ms = g.MeasureString(pstr, stFont, 1000, sf)
                     cx = mh.PLeft + 23 - ms.Width
                     cy = tenkyokuLimit + ((pc - KaisuGaku) * 3)
                     g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
 
-                    pstr = Format(mh.YukaSyuturyokuData2(pc, 1) / 1000, ms_Renamed.neh)   '下弦長
+                    pstr = Format(mh.YukaSyuturyokuData2(pc, 1) / 1000, ml.neh)   '下弦長
                     pstr = Space(10 - Len(pstr)) & pstr
                     ms = g.MeasureString(pstr, stFont, 1000, sf)
                     cx = mh.PLeft + 46 - ms.Width
@@ -284,17 +287,17 @@ L1:
 
                 ElseIf mh.YukaSyuturyokuData2(pc, 5) = 10 Then
                     If mh.YukaSyuturyokuData2(pc, 2) < 99999999 Then
-                        If InStr(mh.YukaSyuturyokuData2(pc, 8), ms_Renamed.nrj) > 0 Then
+                        If InStr(mh.YukaSyuturyokuData2(pc, 8), ml.nrj) > 0 Then
                             stSize = 6
                             stFont = New Font(mh.InsatuFont, stSize, FontStyle.Regular)
-                            pstr = ms_Renamed.ΞΑ & mh.MaxKoyaTakasa(2)
+                            pstr = ml.ΞΑ & mh.MaxKoyaTakasa(2)
                             cx = mh.PLeft + 1
                             cy = tenkyokuLimit + ((pc - KaisuGaku) * 3) + 1
                             g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
-                        ElseIf InStr(mh.YukaSyuturyokuData2(pc, 8), ms_Renamed.ppl) > 0 Then
+                        ElseIf InStr(mh.YukaSyuturyokuData2(pc, 8), ml.ppl) > 0 Then
                             stSize = 6
                             stFont = New Font(mh.InsatuFont, stSize, FontStyle.Regular)
-                            pstr = ms_Renamed.ΠΡ & mh.TaiyoPmenseki & ms_Renamed.puo
+                            pstr = ml.ΠΡ & mh.TaiyoPmenseki & ml.puo
                             cx = mh.PLeft + 1
                             cy = tenkyokuLimit + ((pc - KaisuGaku) * 3) + 1
                             g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
@@ -302,14 +305,14 @@ L1:
                     End If
                     stSize = 9
                     stFont = New Font(mh.InsatuFont, stSize, FontStyle.Regular)
-                    pstr = Format(mh.YukaSyuturyokuData2(pc, 0) / 1000, ms_Renamed.neh)   '上弦長
+                    pstr = Format(mh.YukaSyuturyokuData2(pc, 0) / 1000, ml.neh)   '上弦長
                     pstr = Space(10 - Len(pstr)) & pstr
                     ms = g.MeasureString(pstr, stFont, 1000, sf)
                     cx = mh.PLeft + 23 - ms.Width
                     cy = tenkyokuLimit + ((pc - KaisuGaku) * 3)
                     g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
 
-                    pstr = Format(mh.YukaSyuturyokuData2(pc, 1) / 1000, ms_Renamed.neh)   '下弦長
+                    pstr = Format(mh.YukaSyuturyokuData2(pc, 1) / 1000, ml.neh)   '下弦長
                     pstr = Space(10 - Len(pstr)) & pstr
                     ms = g.MeasureString(pstr, stFont, 1000, sf)
                     cx = mh.PLeft + 46 - ms.Width
@@ -332,14 +335,14 @@ L1:
                 End If
 
                 If mh.YukaSyuturyokuData3(pc, 5) = 2 Then
-                    pstr = Format(mh.YukaSyuturyokuData3(pc, 0) / 1000, ms_Renamed.neh)   '上弦長
+                    pstr = Format(mh.YukaSyuturyokuData3(pc, 0) / 1000, ml.neh)   '上弦長
                     pstr = Space(10 - Len(pstr)) & pstr
                     ms = g.MeasureString(pstr, stFont, 1000, sf)
                     cx = mh.PLeft + 23 - ms.Width
                     cy = tenkyokuLimit + ((pc - KaisuGaku) * 3)
                     g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
 
-                    pstr = Format(mh.YukaSyuturyokuData3(pc, 1) / 1000, ms_Renamed.neh)   '下弦長
+                    pstr = Format(mh.YukaSyuturyokuData3(pc, 1) / 1000, ml.neh)   '下弦長
                     pstr = Space(10 - Len(pstr)) & pstr
                     ms = g.MeasureString(pstr, stFont, 1000, sf)
                     cx = mh.PLeft + 46 - ms.Width
@@ -347,31 +350,31 @@ L1:
                     g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
 
                 ElseIf mh.YukaSyuturyokuData3(pc, 5) = 10 Then
-                    If InStr(mh.YukaSyuturyokuData3(pc, 8), ms_Renamed.nrj) > 0 Then
+                    If InStr(mh.YukaSyuturyokuData3(pc, 8), ml.nrj) > 0 Then
                         stSize = 6
                         stFont = New Font(mh.InsatuFont, stSize, FontStyle.Regular)
-                        pstr = ms_Renamed.ΞΑ & mh.MaxKoyaTakasa(3)
+                        pstr = ml.ΞΑ & mh.MaxKoyaTakasa(3)
                         cx = mh.PLeft + 1
                         cy = tenkyokuLimit + ((pc - KaisuGaku) * 3) + 1
                         g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
-                    ElseIf InStr(mh.YukaSyuturyokuData3(pc, 8), ms_Renamed.ppl) > 0 Then
+                    ElseIf InStr(mh.YukaSyuturyokuData3(pc, 8), ml.ppl) > 0 Then
                         stSize = 6
                         stFont = New Font(mh.InsatuFont, stSize, FontStyle.Regular)
-                        pstr = ms_Renamed.ΠΡ & mh.TaiyoPmenseki & ms_Renamed.puo
+                        pstr = ml.ΠΡ & mh.TaiyoPmenseki & ml.puo
                         cx = mh.PLeft + 1
                         cy = tenkyokuLimit + ((pc - KaisuGaku) * 3) + 1
                         g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
                     End If
                     stSize = 9
                     stFont = New Font(mh.InsatuFont, stSize, FontStyle.Regular)
-                    pstr = Format(mh.YukaSyuturyokuData3(pc, 0) / 1000, ms_Renamed.neh)   '上弦長
+                    pstr = Format(mh.YukaSyuturyokuData3(pc, 0) / 1000, ml.neh)   '上弦長
                     pstr = Space(10 - Len(pstr)) & pstr
                     ms = g.MeasureString(pstr, stFont, 1000, sf)
                     cx = mh.PLeft + 23 - ms.Width
                     cy = tenkyokuLimit + ((pc - KaisuGaku) * 3)
                     g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
 
-                    pstr = Format(mh.YukaSyuturyokuData3(pc, 1) / 1000, ms_Renamed.neh)   '下弦長
+                    pstr = Format(mh.YukaSyuturyokuData3(pc, 1) / 1000, ml.neh)   '下弦長
                     pstr = Space(10 - Len(pstr)) & pstr
                     ms = g.MeasureString(pstr, stFont, 1000, sf)
                     cx = mh.PLeft + 46 - ms.Width
@@ -394,21 +397,21 @@ L1:
             stFont = New Font(mh.InsatuFont, stSize, FontStyle.Regular)
             '荷重
             If bpn = 1 Then
-                pstr = Format(mh.YukaSyuturyokuData1(pc, 4), ms_Renamed.neh)
+                pstr = Format(mh.YukaSyuturyokuData1(pc, 4), ml.neh)
                 If mh.YukaSyuturyokuData1(pc, 9) = 1 Then
                     ' Rows flagged 1 get ms_Renamed.ΠΣ before the figure here and
                     ' ms_Renamed.ΠΤ after it below.
-                    pstr = ms_Renamed.ΠΣ & pstr
+                    pstr = ml.ΠΣ & pstr
                 End If
             ElseIf bpn = 2 Then
-                pstr = Format(mh.YukaSyuturyokuData2(pc, 4), ms_Renamed.neh)
+                pstr = Format(mh.YukaSyuturyokuData2(pc, 4), ml.neh)
                 If mh.YukaSyuturyokuData2(pc, 9) = 1 Then
-                    pstr = ms_Renamed.ΠΣ & pstr
+                    pstr = ml.ΠΣ & pstr
                 End If
             ElseIf bpn = 3 Then
-                pstr = Format(mh.YukaSyuturyokuData3(pc, 4), ms_Renamed.neh)
+                pstr = Format(mh.YukaSyuturyokuData3(pc, 4), ml.neh)
                 If mh.YukaSyuturyokuData3(pc, 9) = 1 Then
-                    pstr = ms_Renamed.ΠΣ & pstr
+                    pstr = ml.ΠΣ & pstr
                 End If
             End If
 
@@ -421,15 +424,15 @@ L1:
                     ' The suffix is added after measuring. Right-alignment uses only the
                     ' prefixed figure, so ms_Renamed.ΠΤ runs past the column's right edge; the
                     ' same holds for the two other flagged columns below.
-                    pstr = pstr & ms_Renamed.ΠΤ
+                    pstr = pstr & ml.ΠΤ
                 End If
             ElseIf bpn = 2 Then
                 If mh.YukaSyuturyokuData2(pc, 9) = 1 Then
-                    pstr = pstr & ms_Renamed.ΠΤ
+                    pstr = pstr & ml.ΠΤ
                 End If
             ElseIf bpn = 3 Then
                 If mh.YukaSyuturyokuData3(pc, 9) = 1 Then
-                    pstr = pstr & ms_Renamed.ΠΤ
+                    pstr = pstr & ml.ΠΤ
                 End If
             End If
             g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
@@ -441,16 +444,16 @@ L1:
                     pstr = ""
                 Else
                     ' Unit weight is stored in thousandths, like the dimensions.
-                    pstr = Format(mh.YukaSyuturyokuData1(pc, 2) / 1000, ms_Renamed.lmt)
+                    pstr = Format(mh.YukaSyuturyokuData1(pc, 2) / 1000, ml.lmt)
                 End If
             ElseIf bpn = 2 Then
                 If mh.YukaSyuturyokuData2(pc, 2) = 99999999 Then
                     pstr = ""
                 Else
-                    pstr = Format(mh.YukaSyuturyokuData2(pc, 2) / 1000, ms_Renamed.lmt)
+                    pstr = Format(mh.YukaSyuturyokuData2(pc, 2) / 1000, ml.lmt)
                 End If
             ElseIf bpn = 3 Then
-                pstr = Format(mh.YukaSyuturyokuData3(pc, 2) / 1000, ms_Renamed.lmt)
+                pstr = Format(mh.YukaSyuturyokuData3(pc, 2) / 1000, ml.lmt)
             End If
 
             pstr = Space(10 - Len(pstr)) & pstr
@@ -464,24 +467,24 @@ L1:
                 If mh.YukaSyuturyokuData1(pc, 6) = 99999999 Then
                     pstr = ""
                 Else
-                    pstr = Format(mh.YukaSyuturyokuData1(pc, 6), ms_Renamed.lmt)
+                    pstr = Format(mh.YukaSyuturyokuData1(pc, 6), ml.lmt)
                     If mh.YukaSyuturyokuData1(pc, 9) = 1 Then
-                        pstr = ms_Renamed.ΠΣ & pstr
+                        pstr = ml.ΠΣ & pstr
                     End If
                 End If
             ElseIf bpn = 2 Then
                 If mh.YukaSyuturyokuData2(pc, 6) = 99999999 Then
                     pstr = ""
                 Else
-                    pstr = Format(mh.YukaSyuturyokuData2(pc, 6), ms_Renamed.lmt)
+                    pstr = Format(mh.YukaSyuturyokuData2(pc, 6), ml.lmt)
                     If mh.YukaSyuturyokuData2(pc, 9) = 1 Then
-                        pstr = ms_Renamed.ΠΣ & pstr
+                        pstr = ml.ΠΣ & pstr
                     End If
                 End If
             ElseIf bpn = 3 Then
-                pstr = Format(mh.YukaSyuturyokuData3(pc, 6), ms_Renamed.lmt)
+                pstr = Format(mh.YukaSyuturyokuData3(pc, 6), ml.lmt)
                 If mh.YukaSyuturyokuData3(pc, 9) = 1 Then
-                    pstr = ms_Renamed.ΠΣ & pstr
+                    pstr = ml.ΠΣ & pstr
                 End If
             End If
 
@@ -492,15 +495,15 @@ L1:
 
             If bpn = 1 Then
                 If mh.YukaSyuturyokuData1(pc, 9) = 1 Then
-                    pstr = pstr & ms_Renamed.ΠΤ
+                    pstr = pstr & ml.ΠΤ
                 End If
             ElseIf bpn = 2 Then
                 If mh.YukaSyuturyokuData2(pc, 9) = 1 Then
-                    pstr = pstr & ms_Renamed.ΠΤ
+                    pstr = pstr & ml.ΠΤ
                 End If
             ElseIf bpn = 3 Then
                 If mh.YukaSyuturyokuData3(pc, 9) = 1 Then
-                    pstr = pstr & ms_Renamed.ΠΤ
+                    pstr = pstr & ml.ΠΤ
                 End If
             End If
             g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
@@ -510,16 +513,16 @@ L1:
                 If mh.YukaSyuturyokuData1(pc, 3) = 99999999 Then
                     pstr = ""
                 Else
-                    pstr = Format(mh.YukaSyuturyokuData1(pc, 3) / 1000, ms_Renamed.lmt)
+                    pstr = Format(mh.YukaSyuturyokuData1(pc, 3) / 1000, ml.lmt)
                 End If
             ElseIf bpn = 2 Then
                 If mh.YukaSyuturyokuData2(pc, 3) = 99999999 Then
                     pstr = ""
                 Else
-                    pstr = Format(mh.YukaSyuturyokuData2(pc, 3) / 1000, ms_Renamed.lmt)
+                    pstr = Format(mh.YukaSyuturyokuData2(pc, 3) / 1000, ml.lmt)
                 End If
             ElseIf bpn = 3 Then
-                pstr = Format(mh.YukaSyuturyokuData3(pc, 3) / 1000, ms_Renamed.lmt)
+                pstr = Format(mh.YukaSyuturyokuData3(pc, 3) / 1000, ml.lmt)
             End If
 
             pstr = Space(10 - Len(pstr)) & pstr
@@ -533,24 +536,24 @@ L1:
                 If mh.YukaSyuturyokuData1(pc, 7) = 99999999 Then
                     pstr = ""
                 Else
-                    pstr = Format(mh.YukaSyuturyokuData1(pc, 7), ms_Renamed.lmt)
+                    pstr = Format(mh.YukaSyuturyokuData1(pc, 7), ml.lmt)
                     If mh.YukaSyuturyokuData1(pc, 9) = 1 Then
-                        pstr = ms_Renamed.ΠΣ & pstr
+                        pstr = ml.ΠΣ & pstr
                     End If
                 End If
             ElseIf bpn = 2 Then
                 If mh.YukaSyuturyokuData2(pc, 7) = 99999999 Then
                     pstr = ""
                 Else
-                    pstr = Format(mh.YukaSyuturyokuData2(pc, 7), ms_Renamed.lmt)
+                    pstr = Format(mh.YukaSyuturyokuData2(pc, 7), ml.lmt)
                     If mh.YukaSyuturyokuData2(pc, 9) = 1 Then
-                        pstr = ms_Renamed.ΠΣ & pstr
+                        pstr = ml.ΠΣ & pstr
                     End If
                 End If
             ElseIf bpn = 3 Then
-                pstr = Format(mh.YukaSyuturyokuData3(pc, 7), ms_Renamed.lmt)
+                pstr = Format(mh.YukaSyuturyokuData3(pc, 7), ml.lmt)
                 If mh.YukaSyuturyokuData3(pc, 9) = 1 Then
-                    pstr = ms_Renamed.ΠΣ & pstr
+                    pstr = ml.ΠΣ & pstr
                 End If
             End If
 
@@ -561,15 +564,15 @@ L1:
 
             If bpn = 1 Then
                 If mh.YukaSyuturyokuData1(pc, 9) = 1 Then
-                    pstr = pstr & ms_Renamed.ΠΤ
+                    pstr = pstr & ml.ΠΤ
                 End If
             ElseIf bpn = 2 Then
                 If mh.YukaSyuturyokuData2(pc, 9) = 1 Then
-                    pstr = pstr & ms_Renamed.ΠΤ
+                    pstr = pstr & ml.ΠΤ
                 End If
             ElseIf bpn = 3 Then
                 If mh.YukaSyuturyokuData3(pc, 9) = 1 Then
-                    pstr = pstr & ms_Renamed.ΠΤ
+                    pstr = pstr & ml.ΠΤ
                 End If
             End If
             g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
@@ -587,44 +590,44 @@ L1:
                     bn = mh.YukaSyuturyokuData1(pc, 8)
                 End If
 
-                If mh.YukaSyuturyokuData1(pc, 5) = 2 And bn = ms_Renamed.ҹ Then
-                    pstr = ms_Renamed.ΠΥ
-                ElseIf mh.YukaSyuturyokuData1(pc, 5) = 2 And bn <> ms_Renamed.ҹ Then
+                If mh.YukaSyuturyokuData1(pc, 5) = 2 And bn = ml.ҹ Then
+                    pstr = ml.ΠΥ
+                ElseIf mh.YukaSyuturyokuData1(pc, 5) = 2 And bn <> ml.ҹ Then
                     ' Names longer than 3 characters go through tbr with pstr already holding
                     ' the raw name; pstr is then read back and prefixed. Shorter names are
                     ' prefixed directly.
                     If Len(mh.YukaSyuturyokuData1(pc, 8)) > 3 Then
                         pstr = mh.YukaSyuturyokuData1(pc, 8)
                         tbr()
-                        pstr = ms_Renamed.ΠΦ & pstr
+                        pstr = ml.ΠΦ & pstr
                     Else
-                        pstr = ms_Renamed.ΠΦ & mh.YukaSyuturyokuData1(pc, 8)
+                        pstr = ml.ΠΦ & mh.YukaSyuturyokuData1(pc, 8)
                     End If
                 ElseIf mh.YukaSyuturyokuData1(pc, 5) = 10 And mh.YukaSyuturyokuData1(pc, 7) = 99999999 Then
-                    pstr = ms_Renamed.lmc
+                    pstr = ml.lmc
                 ElseIf mh.YukaSyuturyokuData1(pc, 5) = 10 Then
-                    If InStr(mh.YukaSyuturyokuData1(pc, 8), ms_Renamed.nrj) > 0 Then
-                        pstr = ms_Renamed.ljr
+                    If InStr(mh.YukaSyuturyokuData1(pc, 8), ml.nrj) > 0 Then
+                        pstr = ml.ljr
                     Else
-                        pstr = ms_Renamed.mrc
+                        pstr = ml.mrc
                     End If
-                ElseIf mh.YukaSyuturyokuData1(pc, 5) = 500 And bn = ms_Renamed.ҹ Then
-                    pstr = ms_Renamed.ΠΧ
-                ElseIf mh.YukaSyuturyokuData1(pc, 5) = 500 And bn <> ms_Renamed.ҹ Then
+                ElseIf mh.YukaSyuturyokuData1(pc, 5) = 500 And bn = ml.ҹ Then
+                    pstr = ml.ΠΧ
+                ElseIf mh.YukaSyuturyokuData1(pc, 5) = 500 And bn <> ml.ҹ Then
                     If Len(mh.YukaSyuturyokuData1(pc, 8)) > 3 Then
                         pstr = mh.YukaSyuturyokuData1(pc, 8)
                         tbr()
-                        pstr = ms_Renamed.ΠΨ & pstr
+                        pstr = ml.ΠΨ & pstr
                     Else
-                        pstr = ms_Renamed.ΠΨ & mh.YukaSyuturyokuData1(pc, 8)
+                        pstr = ml.ΠΨ & mh.YukaSyuturyokuData1(pc, 8)
                     End If
                 Else
                     If Len(mh.YukaSyuturyokuData1(pc, 8)) > 3 Then
                         pstr = mh.YukaSyuturyokuData1(pc, 8)
                         tbr()
-                        pstr = ms_Renamed.ΠΩ & pstr
+                        pstr = ml.ΠΩ & pstr
                     Else
-                        pstr = ms_Renamed.ΠΩ & mh.YukaSyuturyokuData1(pc, 8)
+                        pstr = ml.ΠΩ & mh.YukaSyuturyokuData1(pc, 8)
                     End If
                 End If
             ElseIf bpn = 2 Then
@@ -634,41 +637,41 @@ L1:
                     bn = mh.YukaSyuturyokuData2(pc, 8)
                 End If
 
-                If mh.YukaSyuturyokuData2(pc, 5) = 2 And bn = ms_Renamed.ҹ Then
-                    pstr = ms_Renamed.ΠΥ
-                ElseIf mh.YukaSyuturyokuData2(pc, 5) = 2 And bn <> ms_Renamed.ҹ Then
+                If mh.YukaSyuturyokuData2(pc, 5) = 2 And bn = ml.ҹ Then
+                    pstr = ml.ΠΥ
+                ElseIf mh.YukaSyuturyokuData2(pc, 5) = 2 And bn <> ml.ҹ Then
                     If Len(mh.YukaSyuturyokuData2(pc, 8)) > 3 Then
                         pstr = mh.YukaSyuturyokuData2(pc, 8)
                         tbr()
-                        pstr = ms_Renamed.ΠΦ & pstr
+                        pstr = ml.ΠΦ & pstr
                     Else
-                        pstr = ms_Renamed.ΠΦ & mh.YukaSyuturyokuData2(pc, 8)
+                        pstr = ml.ΠΦ & mh.YukaSyuturyokuData2(pc, 8)
                     End If
                 ElseIf mh.YukaSyuturyokuData2(pc, 5) = 10 And mh.YukaSyuturyokuData2(pc, 7) = 99999999 Then
-                    pstr = ms_Renamed.lmc
+                    pstr = ml.lmc
                 ElseIf mh.YukaSyuturyokuData2(pc, 5) = 10 Then
-                    If InStr(mh.YukaSyuturyokuData2(pc, 8), ms_Renamed.nrj) > 0 Then
-                        pstr = ms_Renamed.ljr
+                    If InStr(mh.YukaSyuturyokuData2(pc, 8), ml.nrj) > 0 Then
+                        pstr = ml.ljr
                     Else
-                        pstr = ms_Renamed.mrc
+                        pstr = ml.mrc
                     End If
-                ElseIf mh.YukaSyuturyokuData2(pc, 5) = 500 And bn = ms_Renamed.ҹ Then
-                    pstr = ms_Renamed.ΠΧ
-                ElseIf mh.YukaSyuturyokuData2(pc, 5) = 500 And bn <> ms_Renamed.ҹ Then
+                ElseIf mh.YukaSyuturyokuData2(pc, 5) = 500 And bn = ml.ҹ Then
+                    pstr = ml.ΠΧ
+                ElseIf mh.YukaSyuturyokuData2(pc, 5) = 500 And bn <> ml.ҹ Then
                     If Len(mh.YukaSyuturyokuData2(pc, 8)) > 3 Then
                         pstr = mh.YukaSyuturyokuData2(pc, 8)
                         tbr()
-                        pstr = ms_Renamed.ΠΨ & pstr
+                        pstr = ml.ΠΨ & pstr
                     Else
-                        pstr = ms_Renamed.ΠΨ & mh.YukaSyuturyokuData2(pc, 8)
+                        pstr = ml.ΠΨ & mh.YukaSyuturyokuData2(pc, 8)
                     End If
                 Else
                     If Len(mh.YukaSyuturyokuData2(pc, 8)) > 3 Then
                         pstr = mh.YukaSyuturyokuData2(pc, 8)
                         tbr()
-                        pstr = ms_Renamed.ΠΩ & pstr
+                        pstr = ml.ΠΩ & pstr
                     Else
-                        pstr = ms_Renamed.ΠΩ & mh.YukaSyuturyokuData2(pc, 8)
+                        pstr = ml.ΠΩ & mh.YukaSyuturyokuData2(pc, 8)
                     End If
                 End If
             ElseIf bpn = 3 Then
@@ -704,7 +707,7 @@ L2:
             ' The area is truncated, not rounded, to two decimals, so 12.3456 prints from
             ' 12.34. It is followed by JisinRyoku(2) and JisinRyoku(1) joined with the ΠΪ, mfo
             ' and lpw texts.
-            pstr = CStr(Format(Fix(mh.SumKoryoMenseki(2) * 100) / 100, ms_Renamed.kfa) & ms_Renamed.ΠΪ & mh.JisinRyoku(2) & ms_Renamed.mfo & mh.JisinRyoku(1) & ms_Renamed.lpw)
+            pstr = CStr(Format(Fix(mh.SumKoryoMenseki(2) * 100) / 100, ml.kfa) & ml.ΠΪ & mh.JisinRyoku(2) & ml.mfo & mh.JisinRyoku(1) & ml.lpw)
             ms = g.MeasureString(pstr, stFont, 1000, sf)
             cx = mh.PLeft + 10
             cy = tenkyokuLimit
@@ -712,32 +715,32 @@ L2:
 
             ' Deducted amount = area * (1 - JisinRyoku(2) / JisinRyoku(1)), truncated to four
             ' decimals. For example, 12.5 * (1 - 3/4) = 3.125. JisinRyoku(1) must be non-zero.
-            pstr = ms_Renamed.kfs & Format(Fix(mh.SumKoryoMenseki(2) * 10000 * (1 - (mh.JisinRyoku(2) / mh.JisinRyoku(1)))) / 10000, ms_Renamed.neh)
+            pstr = ml.kfs & Format(Fix(mh.SumKoryoMenseki(2) * 10000 * (1 - (mh.JisinRyoku(2) / mh.JisinRyoku(1)))) / 10000, ml.neh)
             ms = g.MeasureString(pstr, stFont, 1000, sf)
             cx = mh.PLeft + 74 - ms.Width
             cy = tenkyokuLimit
             g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
 
-            pstr = ms_Renamed.ΠΫ
+            pstr = ml.ΠΫ
             ms = g.MeasureString(pstr, stFont, 1000, sf)
             cx = mh.PLeft + 146
             cy = tenkyokuLimit
             g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
         ElseIf bpn = 2 And mh.YukamensekiKoryoChk And mh.SumKoryoMenseki(3) > 0 Then
             tenkyokuLimit = tenkyokuLimit + ((mh.YukaMaisu(bpn) - KaisuGaku) * 3) + 4
-            pstr = CStr(Format(Fix(mh.SumKoryoMenseki(3) * 100) / 100, ms_Renamed.kfa) & ms_Renamed.ΠΪ & mh.JisinRyoku(3) & ms_Renamed.mfo & mh.JisinRyoku(2) & ms_Renamed.lpw)
+            pstr = CStr(Format(Fix(mh.SumKoryoMenseki(3) * 100) / 100, ml.kfa) & ml.ΠΪ & mh.JisinRyoku(3) & ml.mfo & mh.JisinRyoku(2) & ml.lpw)
             ms = g.MeasureString(pstr, stFont, 1000, sf)
             cx = mh.PLeft + 10
             cy = tenkyokuLimit
             g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
 
-            pstr = ms_Renamed.kfs & Format(Fix(mh.SumKoryoMenseki(3) * 10000 * (1 - (mh.JisinRyoku(3) / mh.JisinRyoku(2)))) / 10000, ms_Renamed.neh)
+            pstr = ml.kfs & Format(Fix(mh.SumKoryoMenseki(3) * 10000 * (1 - (mh.JisinRyoku(3) / mh.JisinRyoku(2)))) / 10000, ml.neh)
             ms = g.MeasureString(pstr, stFont, 1000, sf)
             cx = mh.PLeft + 74 - ms.Width
             cy = tenkyokuLimit
             g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
 
-            pstr = ms_Renamed.ΠΫ
+            pstr = ml.ΠΫ
             ms = g.MeasureString(pstr, stFont, 1000, sf)
             cx = mh.PLeft + 146
             cy = tenkyokuLimit
@@ -760,25 +763,25 @@ L2:
         tenkyokuLimit = tenkyokuLimit + 3
 
         ' Level subtotal row: the label, then area at 74, SumNX at 115 and SumNY at 161.
-        pstr = ms_Renamed.oqf
+        pstr = ml.oqf
         ms = g.MeasureString(pstr, stFont, 1000, sf)
         cx = mh.PLeft + 1
         cy = tenkyokuLimit - (ms.Height / 2)
         g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
 
-        pstr = ms_Renamed.ΞΔ
+        pstr = ml.ΞΔ
         ms = g.MeasureString(pstr, stFont, 1000, sf)
         cx = mh.PLeft + 74 - ms.Width
         cy = tenkyokuLimit - (ms.Height / 2)
         g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
 
-        pstr = ms_Renamed.Πά
+        pstr = ml.Πά
         ms = g.MeasureString(pstr, stFont, 1000, sf)
         cx = mh.PLeft + 115 - ms.Width
         cy = tenkyokuLimit - (ms.Height / 2)
         g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
 
-        pstr = ms_Renamed.Πέ
+        pstr = ml.Πέ
         ms = g.MeasureString(pstr, stFont, 1000, sf)
         cx = mh.PLeft + 161 - ms.Width
         cy = tenkyokuLimit - (ms.Height / 2)
@@ -788,9 +791,9 @@ L2:
         ' KeisanHoho = 11 also gates the ventilation table, so this label and that table
         ' switch together.
         If mh.KeisanHoho = 11 Then
-            pstr = ms_Renamed.niy
+            pstr = ml.niy
         Else
-            pstr = ms_Renamed.Πή
+            pstr = ml.Πή
         End If
 
         ms = g.MeasureString(pstr, stFont, 1000, sf)
@@ -798,19 +801,19 @@ L2:
         cy = tenkyokuLimit - (ms.Height / 2)
         g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
 
-        pstr = Format(mh.TyokuYukaMenseki(bpn), ms_Renamed.kfa)   '面積
+        pstr = Format(mh.TyokuYukaMenseki(bpn), ml.kfa)   '面積
         ms = g.MeasureString(pstr, stFont, 1000, sf)
         cx = mh.PLeft + 74 - ms.Width
         cy = tenkyokuLimit - (ms.Height / 2)
         g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
 
-        pstr = Format(mh.SumNX(bpn), ms_Renamed.lmt)    '短辺荷重
+        pstr = Format(mh.SumNX(bpn), ml.lmt)    '短辺荷重
         ms = g.MeasureString(pstr, stFont, 1000, sf)
         cx = mh.PLeft + 115 - ms.Width
         cy = tenkyokuLimit - (ms.Height / 2)
         g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
 
-        pstr = Format(mh.SumNY(bpn), ms_Renamed.lmt)    '長辺荷重
+        pstr = Format(mh.SumNY(bpn), ml.lmt)    '長辺荷重
         ms = g.MeasureString(pstr, stFont, 1000, sf)
         cx = mh.PLeft + 161 - ms.Width
         cy = tenkyokuLimit - (ms.Height / 2)
@@ -827,7 +830,7 @@ L2:
                 g.DrawLine(SPen, mh.PLeft, tenkyokuLimit, mh.PLeft + LW1, tenkyokuLimit)
                 tenkyokuLimit = tenkyokuLimit + 3
 
-                pstr = ms_Renamed.ΠΫ
+                pstr = ml.ΠΫ
                 ms = g.MeasureString(pstr, stFont, 1000, sf)
                 cx = mh.PLeft + 1
                 cy = tenkyokuLimit - (ms.Height / 2)
@@ -835,14 +838,14 @@ L2:
 
                 ' This is the same four-decimal truncated deduction as in the note row,
                 ' repeated on its own line.
-                pstr = Format(Fix(mh.SumKoryoMenseki(2) * 10000 * (1 - (mh.JisinRyoku(2) / mh.JisinRyoku(1)))) / 10000, ms_Renamed.neh)
+                pstr = Format(Fix(mh.SumKoryoMenseki(2) * 10000 * (1 - (mh.JisinRyoku(2) / mh.JisinRyoku(1)))) / 10000, ml.neh)
                 ms = g.MeasureString(pstr, stFont, 1000, sf)
                 cx = mh.PLeft + 74 - ms.Width
                 cy = tenkyokuLimit - (ms.Height / 2)
                 g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
 
                 tenkyokuLimit = tenkyokuLimit + 3
-                pstr = ms_Renamed.Πί
+                pstr = ml.Πί
                 ms = g.MeasureString(pstr, stFont, 1000, sf)
                 cx = mh.PLeft + 1
                 cy = tenkyokuLimit - (ms.Height / 2)
@@ -850,7 +853,7 @@ L2:
 
                 ' Corrected area = TyokuYukaMenseki(1) + TyokuKoryoHoseiMenseki(1) truncated
                 ' to two decimals, so 80 + 3.456 prints 83.45.
-                pstr = Format(mh.TyokuYukaMenseki(1) + (Fix(mh.TyokuKoryoHoseiMenseki(1) * 100) / 100), ms_Renamed.kfa) '面積
+                pstr = Format(mh.TyokuYukaMenseki(1) + (Fix(mh.TyokuKoryoHoseiMenseki(1) * 100) / 100), ml.kfa) '面積
                 ms = g.MeasureString(pstr, stFont, 1000, sf)
                 cx = mh.PLeft + 74 - ms.Width
                 cy = tenkyokuLimit - (ms.Height / 2)
@@ -863,26 +866,26 @@ L2:
                     g.DrawLine(SPen, mh.PLeft, tenkyokuLimit, mh.PLeft + LW1, tenkyokuLimit)
                     tenkyokuLimit = tenkyokuLimit + 3
 
-                    pstr = ms_Renamed.ΠΫ
+                    pstr = ml.ΠΫ
                     ms = g.MeasureString(pstr, stFont, 1000, sf)
                     cx = mh.PLeft + 1
                     cy = tenkyokuLimit - (ms.Height / 2)
                     g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
 
-                    pstr = Format(Fix(mh.SumKoryoMenseki(3) * 10000 * (1 - (mh.JisinRyoku(3) / mh.JisinRyoku(2)))) / 10000, ms_Renamed.neh)
+                    pstr = Format(Fix(mh.SumKoryoMenseki(3) * 10000 * (1 - (mh.JisinRyoku(3) / mh.JisinRyoku(2)))) / 10000, ml.neh)
                     ms = g.MeasureString(pstr, stFont, 1000, sf)
                     cx = mh.PLeft + 74 - ms.Width
                     cy = tenkyokuLimit - (ms.Height / 2)
                     g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
 
                     tenkyokuLimit = tenkyokuLimit + 3
-                    pstr = ms_Renamed.Πί
+                    pstr = ml.Πί
                     ms = g.MeasureString(pstr, stFont, 1000, sf)
                     cx = mh.PLeft + 1
                     cy = tenkyokuLimit - (ms.Height / 2)
                     g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
 
-                    pstr = Format(mh.TyokuYukaMenseki(2) + (Fix(mh.TyokuKoryoHoseiMenseki(2) * 100) / 100), ms_Renamed.kfa) '面積
+                    pstr = Format(mh.TyokuYukaMenseki(2) + (Fix(mh.TyokuKoryoHoseiMenseki(2) * 100) / 100), ml.kfa) '面積
                     ms = g.MeasureString(pstr, stFont, 1000, sf)
                     cx = mh.PLeft + 74 - ms.Width
                     cy = tenkyokuLimit - (ms.Height / 2)
@@ -923,7 +926,7 @@ L2:
                 If mh.YukamensekiKoryoChk Then
                     ' The heading appears only with YukamensekiKoryoChk on, the same condition
                     ' under which the dimensions below are not drawn.
-                    pstr = ms_Renamed.Πΰ
+                    pstr = ml.Πΰ
                     ms = g.MeasureString(pstr, stFont, 3000, sf)
                     cx = mh.PLeft + 1
                     cy = tenkyokuLimit + 3
@@ -944,7 +947,7 @@ L2:
                         End If
                         KaisuGaku = KaisuGaku + 1
                         If mh.YukaSyuturyokuData2(pc, 5) = 2 Then
-                            pstr = Format(mh.YukaSyuturyokuData2(pc, 0) / 1000, ms_Renamed.neh)
+                            pstr = Format(mh.YukaSyuturyokuData2(pc, 0) / 1000, ml.neh)
                             ms = g.MeasureString(pstr, stFont, 3000, sf)
                             cx = mh.PLeft + 23 - ms.Width
                             cy = tenkyokuLimit + (KaisuGaku * 3)
@@ -953,7 +956,7 @@ L2:
                             If Not mh.YukamensekiKoryoChk Then
                                 g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
                             End If
-                            pstr = Format(mh.YukaSyuturyokuData2(pc, 1) / 1000, ms_Renamed.neh)
+                            pstr = Format(mh.YukaSyuturyokuData2(pc, 1) / 1000, ml.neh)
                             ms = g.MeasureString(pstr, stFont, 3000, sf)
                             cx = mh.PLeft + 46 - ms.Width
                             cy = tenkyokuLimit + (KaisuGaku * 3)
@@ -962,10 +965,10 @@ L2:
                             End If
                         ElseIf mh.YukaSyuturyokuData2(pc, 5) = 10 Then
                             If mh.YukaSyuturyokuData2(pc, 2) < 99999999 Then
-                                If InStr(mh.YukaSyuturyokuData2(pc, 8), ms_Renamed.nrj) > 0 Then
+                                If InStr(mh.YukaSyuturyokuData2(pc, 8), ml.nrj) > 0 Then
                                     stSize = 6
                                     stFont = New Font(mh.InsatuFont, stSize, FontStyle.Regular)
-                                    pstr = ms_Renamed.ΞΑ & mh.MaxKoyaTakasa(2)
+                                    pstr = ml.ΞΑ & mh.MaxKoyaTakasa(2)
                                     ms = g.MeasureString(pstr, stFont, 3000, sf)
                                     cx = mh.PLeft + 1
                                     cy = tenkyokuLimit + (KaisuGaku * 3) + 1
@@ -976,14 +979,14 @@ L2:
                                 stSize = 9
                                 stFont = New Font(mh.InsatuFont, stSize, FontStyle.Regular)
                             End If
-                            pstr = Format(mh.YukaSyuturyokuData2(pc, 0) / 1000, ms_Renamed.neh)
+                            pstr = Format(mh.YukaSyuturyokuData2(pc, 0) / 1000, ml.neh)
                             ms = g.MeasureString(pstr, stFont, 3000, sf)
                             cx = mh.PLeft + 23 - ms.Width
                             cy = tenkyokuLimit + (KaisuGaku * 3)
                             If Not mh.YukamensekiKoryoChk Then
                                 g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
                             End If
-                            pstr = Format(mh.YukaSyuturyokuData2(pc, 1) / 1000, ms_Renamed.neh)
+                            pstr = Format(mh.YukaSyuturyokuData2(pc, 1) / 1000, ml.neh)
                             ms = g.MeasureString(pstr, stFont, 3000, sf)
                             cx = mh.PLeft + 46 - ms.Width
                             cy = tenkyokuLimit + (KaisuGaku * 3)
@@ -1007,14 +1010,14 @@ L2:
                         End If
                         KaisuGaku = KaisuGaku + 1
                         If mh.YukaSyuturyokuData3(pc, 5) = 2 Then
-                            pstr = Format(mh.YukaSyuturyokuData3(pc, 0) / 1000, ms_Renamed.neh)
+                            pstr = Format(mh.YukaSyuturyokuData3(pc, 0) / 1000, ml.neh)
                             ms = g.MeasureString(pstr, stFont, 3000, sf)
                             cx = mh.PLeft + 23 - ms.Width
                             cy = tenkyokuLimit + (KaisuGaku * 3)
                             If Not mh.YukamensekiKoryoChk Then
                                 g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
                             End If
-                            pstr = Format(mh.YukaSyuturyokuData3(pc, 1) / 1000, ms_Renamed.neh)
+                            pstr = Format(mh.YukaSyuturyokuData3(pc, 1) / 1000, ml.neh)
                             ms = g.MeasureString(pstr, stFont, 3000, sf)
                             cx = mh.PLeft + 46 - ms.Width
                             cy = tenkyokuLimit + (KaisuGaku * 3)
@@ -1022,10 +1025,10 @@ L2:
                                 g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
                             End If
                         ElseIf mh.YukaSyuturyokuData3(pc, 5) = 10 Then
-                            If InStr(mh.YukaSyuturyokuData3(pc, 8), ms_Renamed.nrj) > 0 Then
+                            If InStr(mh.YukaSyuturyokuData3(pc, 8), ml.nrj) > 0 Then
                                 stSize = 6
                                 stFont = New Font(mh.InsatuFont, stSize, FontStyle.Regular)
-                                pstr = ms_Renamed.ΞΑ & mh.MaxKoyaTakasa(3)
+                                pstr = ml.ΞΑ & mh.MaxKoyaTakasa(3)
                                 ms = g.MeasureString(pstr, stFont, 3000, sf)
                                 cx = mh.PLeft + 1
                                 cy = tenkyokuLimit + (KaisuGaku * 3) + 1
@@ -1035,14 +1038,14 @@ L2:
                             End If
                             stSize = 9
                             stFont = New Font(mh.InsatuFont, stSize, FontStyle.Regular)
-                            pstr = Format(mh.YukaSyuturyokuData3(pc, 0) / 1000, ms_Renamed.neh)
+                            pstr = Format(mh.YukaSyuturyokuData3(pc, 0) / 1000, ml.neh)
                             ms = g.MeasureString(pstr, stFont, 3000, sf)
                             cx = mh.PLeft + 23 - ms.Width
                             cy = tenkyokuLimit + (KaisuGaku * 3)
                             If Not mh.YukamensekiKoryoChk Then
                                 g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
                             End If
-                            pstr = Format(mh.YukaSyuturyokuData3(pc, 1) / 1000, ms_Renamed.neh)
+                            pstr = Format(mh.YukaSyuturyokuData3(pc, 1) / 1000, ml.neh)
                             ms = g.MeasureString(pstr, stFont, 3000, sf)
                             cx = mh.PLeft + 46 - ms.Width
                             cy = tenkyokuLimit + (KaisuGaku * 3)
@@ -1069,14 +1072,14 @@ L2:
                         ' With YukamensekiKoryoChk on, the column 4, 6 and 7 figures print
                         ' negated. Unit weight and section modulus keep their sign.
                         If bpn = 2 Then
-                            pstr = Format(-mh.YukaSyuturyokuData2(pc, 4), ms_Renamed.neh)
+                            pstr = Format(-mh.YukaSyuturyokuData2(pc, 4), ml.neh)
                         ElseIf bpn = 3 Then
-                            pstr = Format(-mh.YukaSyuturyokuData3(pc, 4), ms_Renamed.neh)
+                            pstr = Format(-mh.YukaSyuturyokuData3(pc, 4), ml.neh)
                         End If
                     ElseIf bpn = 2 Then
-                        pstr = Format(mh.YukaSyuturyokuData2(pc, 4), ms_Renamed.neh)
+                        pstr = Format(mh.YukaSyuturyokuData2(pc, 4), ml.neh)
                     ElseIf bpn = 3 Then
-                        pstr = Format(mh.YukaSyuturyokuData3(pc, 4), ms_Renamed.neh)
+                        pstr = Format(mh.YukaSyuturyokuData3(pc, 4), ml.neh)
                     End If
                     ms = g.MeasureString(pstr, stFont, 3000, sf)
                     cx = mh.PLeft + 74 - ms.Width
@@ -1088,10 +1091,10 @@ L2:
                         If mh.YukaSyuturyokuData2(pc, 2) = 99999999 Then
                             pstr = ""
                         Else
-                            pstr = Format(mh.YukaSyuturyokuData2(pc, 2) / 1000, ms_Renamed.lmt)
+                            pstr = Format(mh.YukaSyuturyokuData2(pc, 2) / 1000, ml.lmt)
                         End If
                     ElseIf bpn = 3 Then
-                        pstr = Format(mh.YukaSyuturyokuData3(pc, 2) / 1000, ms_Renamed.lmt)
+                        pstr = Format(mh.YukaSyuturyokuData3(pc, 2) / 1000, ml.lmt)
                     End If
                     ms = g.MeasureString(pstr, stFont, 3000, sf)
                     cx = mh.PLeft + 94 - ms.Width
@@ -1104,19 +1107,19 @@ L2:
                             If mh.YukaSyuturyokuData2(pc, 6) = 99999999 Then
                                 pstr = ""
                             Else
-                                pstr = Format(-mh.YukaSyuturyokuData2(pc, 6), ms_Renamed.lmt)
+                                pstr = Format(-mh.YukaSyuturyokuData2(pc, 6), ml.lmt)
                             End If
                         ElseIf bpn = 3 Then
-                            pstr = Format(-mh.YukaSyuturyokuData3(pc, 6), ms_Renamed.lmt)
+                            pstr = Format(-mh.YukaSyuturyokuData3(pc, 6), ml.lmt)
                         End If
                     ElseIf bpn = 2 Then
                         If mh.YukaSyuturyokuData2(pc, 6) = 99999999 Then
                             pstr = ""
                         Else
-                            pstr = Format(mh.YukaSyuturyokuData2(pc, 6), ms_Renamed.lmt)
+                            pstr = Format(mh.YukaSyuturyokuData2(pc, 6), ml.lmt)
                         End If
                     ElseIf bpn = 3 Then
-                        pstr = Format(mh.YukaSyuturyokuData3(pc, 6), ms_Renamed.lmt)
+                        pstr = Format(mh.YukaSyuturyokuData3(pc, 6), ml.lmt)
                     End If
                     ms = g.MeasureString(pstr, stFont, 3000, sf)
                     cx = mh.PLeft + 115 - ms.Width
@@ -1128,10 +1131,10 @@ L2:
                         If mh.YukaSyuturyokuData2(pc, 3) = 99999999 Then
                             pstr = ""
                         Else
-                            pstr = Format(mh.YukaSyuturyokuData2(pc, 3) / 1000, ms_Renamed.lmt)
+                            pstr = Format(mh.YukaSyuturyokuData2(pc, 3) / 1000, ml.lmt)
                         End If
                     ElseIf bpn = 3 Then
-                        pstr = Format(mh.YukaSyuturyokuData3(pc, 3) / 1000, ms_Renamed.lmt)
+                        pstr = Format(mh.YukaSyuturyokuData3(pc, 3) / 1000, ml.lmt)
                     End If
                     ms = g.MeasureString(pstr, stFont, 3000, sf)
                     cx = mh.PLeft + 138 - ms.Width
@@ -1144,19 +1147,19 @@ L2:
                             If mh.YukaSyuturyokuData2(pc, 7) = 99999999 Then
                                 pstr = ""
                             Else
-                                pstr = Format(-mh.YukaSyuturyokuData2(pc, 7), ms_Renamed.lmt)
+                                pstr = Format(-mh.YukaSyuturyokuData2(pc, 7), ml.lmt)
                             End If
                         ElseIf bpn = 3 Then
-                            pstr = Format(-mh.YukaSyuturyokuData3(pc, 7), ms_Renamed.lmt)
+                            pstr = Format(-mh.YukaSyuturyokuData3(pc, 7), ml.lmt)
                         End If
                     ElseIf bpn = 2 Then
                         If mh.YukaSyuturyokuData2(pc, 7) = 99999999 Then
                             pstr = ""
                         Else
-                            pstr = Format(mh.YukaSyuturyokuData2(pc, 7), ms_Renamed.lmt)
+                            pstr = Format(mh.YukaSyuturyokuData2(pc, 7), ml.lmt)
                         End If
                     ElseIf bpn = 3 Then
-                        pstr = Format(mh.YukaSyuturyokuData3(pc, 7), ms_Renamed.lmt)
+                        pstr = Format(mh.YukaSyuturyokuData3(pc, 7), ml.lmt)
                     End If
                     ms = g.MeasureString(pstr, stFont, 3000, sf)
                     cx = mh.PLeft + 161 - ms.Width
@@ -1167,67 +1170,67 @@ L2:
                     stSize = 8
                     stFont = New Font(mh.InsatuFont, stSize, FontStyle.Regular)
                     If bpn = 2 Then
-                        If mh.YukaSyuturyokuData2(pc, 5) = 2 And mh.YukaSyuturyokuData2(pc, 8) = ms_Renamed.ҹ Then
-                            pstr = ms_Renamed.ΠΥ
-                        ElseIf mh.YukaSyuturyokuData2(pc, 5) = 2 And mh.YukaSyuturyokuData2(pc, 8) <> ms_Renamed.ҹ Then
+                        If mh.YukaSyuturyokuData2(pc, 5) = 2 And mh.YukaSyuturyokuData2(pc, 8) = ml.ҹ Then
+                            pstr = ml.ΠΥ
+                        ElseIf mh.YukaSyuturyokuData2(pc, 5) = 2 And mh.YukaSyuturyokuData2(pc, 8) <> ml.ҹ Then
                             If Len(mh.YukaSyuturyokuData2(pc, 8)) > 3 Then
                                 pstr = mh.YukaSyuturyokuData2(pc, 8)
                                 tbr()
-                                pstr = ms_Renamed.ΠΦ & pstr
+                                pstr = ml.ΠΦ & pstr
                             Else
-                                pstr = ms_Renamed.ΠΦ & mh.YukaSyuturyokuData2(pc, 8)
+                                pstr = ml.ΠΦ & mh.YukaSyuturyokuData2(pc, 8)
                             End If
                         ElseIf mh.YukaSyuturyokuData2(pc, 5) = 10 And mh.YukaSyuturyokuData2(pc, 7) = 99999999 Then
-                            pstr = ms_Renamed.lmc
+                            pstr = ml.lmc
                         ElseIf mh.YukaSyuturyokuData2(pc, 5) = 10 Then
-                            If InStr(mh.YukaSyuturyokuData2(pc, 8), ms_Renamed.nrj) > 0 Then
-                                pstr = ms_Renamed.ljr
+                            If InStr(mh.YukaSyuturyokuData2(pc, 8), ml.nrj) > 0 Then
+                                pstr = ml.ljr
                             Else
-                                pstr = ms_Renamed.mrc
+                                pstr = ml.mrc
                             End If
-                        ElseIf mh.YukaSyuturyokuData2(pc, 5) = 500 And bn = ms_Renamed.ҹ Then
-                            pstr = ms_Renamed.ΠΧ
-                        ElseIf mh.YukaSyuturyokuData2(pc, 5) = 500 And bn <> ms_Renamed.ҹ Then
+                        ElseIf mh.YukaSyuturyokuData2(pc, 5) = 500 And bn = ml.ҹ Then
+                            pstr = ml.ΠΧ
+                        ElseIf mh.YukaSyuturyokuData2(pc, 5) = 500 And bn <> ml.ҹ Then
                             If Len(mh.YukaSyuturyokuData2(pc, 8)) > 3 Then
                                 pstr = mh.YukaSyuturyokuData2(pc, 8)
                                 tbr()
-                                pstr = ms_Renamed.ΠΨ & pstr
+                                pstr = ml.ΠΨ & pstr
                             Else
-                                pstr = ms_Renamed.ΠΨ & mh.YukaSyuturyokuData2(pc, 8)
+                                pstr = ml.ΠΨ & mh.YukaSyuturyokuData2(pc, 8)
                             End If
                         Else
                             If Len(mh.YukaSyuturyokuData2(pc, 8)) > 3 Then
                                 pstr = mh.YukaSyuturyokuData2(pc, 8)
                                 tbr()
-                                pstr = ms_Renamed.ΠΩ & pstr
+                                pstr = ml.ΠΩ & pstr
                             Else
-                                pstr = ms_Renamed.ΠΩ & mh.YukaSyuturyokuData2(pc, 8)
+                                pstr = ml.ΠΩ & mh.YukaSyuturyokuData2(pc, 8)
                             End If
                         End If
                     ElseIf bpn = 3 Then
-                        If mh.YukaSyuturyokuData3(pc, 5) = 2 And mh.YukaSyuturyokuData3(pc, 8) = ms_Renamed.ҹ Then
-                            pstr = ms_Renamed.ΠΥ
-                        ElseIf mh.YukaSyuturyokuData3(pc, 5) = 2 And mh.YukaSyuturyokuData3(pc, 8) <> ms_Renamed.ҹ Then
+                        If mh.YukaSyuturyokuData3(pc, 5) = 2 And mh.YukaSyuturyokuData3(pc, 8) = ml.ҹ Then
+                            pstr = ml.ΠΥ
+                        ElseIf mh.YukaSyuturyokuData3(pc, 5) = 2 And mh.YukaSyuturyokuData3(pc, 8) <> ml.ҹ Then
                             If Len(mh.YukaSyuturyokuData3(pc, 8)) > 3 Then
                                 pstr = mh.YukaSyuturyokuData3(pc, 8)
                                 tbr()
-                                pstr = ms_Renamed.ΠΦ & pstr
+                                pstr = ml.ΠΦ & pstr
                             Else
-                                pstr = ms_Renamed.ΠΦ & mh.YukaSyuturyokuData3(pc, 8)
+                                pstr = ml.ΠΦ & mh.YukaSyuturyokuData3(pc, 8)
                             End If
                         ElseIf mh.YukaSyuturyokuData3(pc, 5) = 10 Then
-                            If InStr(mh.YukaSyuturyokuData3(pc, 8), ms_Renamed.nrj) > 0 Then
-                                pstr = ms_Renamed.ljr
+                            If InStr(mh.YukaSyuturyokuData3(pc, 8), ml.nrj) > 0 Then
+                                pstr = ml.ljr
                             Else
-                                pstr = ms_Renamed.mrc
+                                pstr = ml.mrc
                             End If
                         Else
                             If Len(mh.YukaSyuturyokuData3(pc, 8)) > 3 Then
                                 pstr = mh.YukaSyuturyokuData3(pc, 8)
                                 tbr()
-                                pstr = ms_Renamed.ΠΩ & pstr
+                                pstr = ml.ΠΩ & pstr
                             Else
-                                pstr = ms_Renamed.ΠΩ & mh.YukaSyuturyokuData3(pc, 8)
+                                pstr = ml.ΠΩ & mh.YukaSyuturyokuData3(pc, 8)
                             End If
                         End If
                     End If
@@ -1239,8 +1242,8 @@ L2:
                 Next
 
                 tenkyokuLimit = tenkyokuLimit + (KaisuGaku * 3) + 5.5
-                If bpn = 2 Then pstr = ms_Renamed.lhr
-                If bpn = 3 Then pstr = ms_Renamed.nzp
+                If bpn = 2 Then pstr = ml.lhr
+                If bpn = 3 Then pstr = ml.nzp
                 ' With the flag on, the label is empty when any row is flagged 1; otherwise it
                 ' is the level text plus ms_Renamed.Πα. With the flag off, it is always
                 ' ms_Renamed.Πβ.
@@ -1249,10 +1252,10 @@ L2:
                     If kyokaiUmu = True Then
                         pstr = ""
                     Else
-                        pstr = pstr & ms_Renamed.Πα
+                        pstr = pstr & ml.Πα
                     End If
                 Else
-                    pstr = ms_Renamed.Πβ
+                    pstr = ml.Πβ
                 End If
                 ms = g.MeasureString(pstr, stFont, 3000, sf)
                 cx = mh.PLeft + 1
@@ -1264,9 +1267,9 @@ L2:
                     ' the level area; with it off, it adds it in. The load totals follow the
                     ' same sign with the DSub sums, for example 300 - 40 = 260 versus 300 + 40
                     ' = 340.
-                    pstr = Format(mh.TyokuYukaMenseki(bpn) + mh.TyokuKoryoHoseiMenseki(bpn) - mh.TyokuKoryoMenseki(bpn), ms_Renamed.kfa)
+                    pstr = Format(mh.TyokuYukaMenseki(bpn) + mh.TyokuKoryoHoseiMenseki(bpn) - mh.TyokuKoryoMenseki(bpn), ml.kfa)
                 Else
-                    pstr = Format(mh.TyokuYukaMenseki(bpn) + mh.TyokuKoryoMenseki(bpn), ms_Renamed.kfa)
+                    pstr = Format(mh.TyokuYukaMenseki(bpn) + mh.TyokuKoryoMenseki(bpn), ml.kfa)
                 End If
                 ms = g.MeasureString(pstr, stFont, 3000, sf)
                 cx = mh.PLeft + 74 - ms.Width
@@ -1274,9 +1277,9 @@ L2:
                 g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
 
                 If mh.YukamensekiKoryoChk Then
-                    pstr = Format(mh.SumNX(bpn) - mh.SumNXDSub(bpn), ms_Renamed.lmt)
+                    pstr = Format(mh.SumNX(bpn) - mh.SumNXDSub(bpn), ml.lmt)
                 Else
-                    pstr = Format(mh.SumNX(bpn) + mh.SumNXDSub(bpn), ms_Renamed.lmt)
+                    pstr = Format(mh.SumNX(bpn) + mh.SumNXDSub(bpn), ml.lmt)
                 End If
                 ms = g.MeasureString(pstr, stFont, 3000, sf)
                 cx = mh.PLeft + 115 - ms.Width
@@ -1284,9 +1287,9 @@ L2:
                 g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
 
                 If mh.YukamensekiKoryoChk Then
-                    pstr = Format(mh.SumNY(bpn) - mh.SumNYDSub(bpn), ms_Renamed.lmt)
+                    pstr = Format(mh.SumNY(bpn) - mh.SumNYDSub(bpn), ml.lmt)
                 Else
-                    pstr = Format(mh.SumNY(bpn) + mh.SumNYDSub(bpn), ms_Renamed.lmt)
+                    pstr = Format(mh.SumNY(bpn) + mh.SumNYDSub(bpn), ml.lmt)
                 End If
                 ms = g.MeasureString(pstr, stFont, 3000, sf)
                 cx = mh.PLeft + 161 - ms.Width
@@ -1301,25 +1304,25 @@ L2:
                 g.DrawLine(SPen, mh.PLeft, tenkyokuLimit, mh.PLeft + LW1, tenkyokuLimit)
                 tenkyokuLimit = tenkyokuLimit + 3
 
-                pstr = ms_Renamed.Πγ
+                pstr = ml.Πγ
                 ms = g.MeasureString(pstr, stFont, 1000, sf)
                 cx = mh.PLeft + 1
                 cy = tenkyokuLimit - (ms.Height / 2)
                 g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
 
-                pstr = Format(mh.SumYukaMensekiSub(bpn), ms_Renamed.kfa)
+                pstr = Format(mh.SumYukaMensekiSub(bpn), ml.kfa)
                 ms = g.MeasureString(pstr, stFont, 1000, sf)
                 cx = mh.PLeft + 74 - ms.Width
                 cy = tenkyokuLimit - (ms.Height / 2)
                 g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
 
-                pstr = Format(mh.SumNXSub(bpn), ms_Renamed.lmt)
+                pstr = Format(mh.SumNXSub(bpn), ml.lmt)
                 ms = g.MeasureString(pstr, stFont, 1000, sf)
                 cx = mh.PLeft + 115 - ms.Width
                 cy = tenkyokuLimit - (ms.Height / 2)
                 g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
 
-                pstr = Format(mh.SumNYSub(bpn), ms_Renamed.lmt)
+                pstr = Format(mh.SumNYSub(bpn), ml.lmt)
                 ms = g.MeasureString(pstr, stFont, 1000, sf)
                 cx = mh.PLeft + 161 - ms.Width
                 cy = tenkyokuLimit - (ms.Height / 2)
@@ -1353,9 +1356,9 @@ L2:
 
             '単位
             If mh.OmomiChk Then
-                pstr = ms_Renamed.Πδ
+                pstr = ml.Πδ
             Else
-                pstr = ms_Renamed.Πε
+                pstr = ml.Πε
             End If
 
             ms = g.MeasureString(pstr, stFont, 1000, sf)
@@ -1370,14 +1373,14 @@ L2:
                     ' Πζ and lpw. bpn + 1 indexes the next level, so the arrays need an entry
                     ' one past bpn.
                     If mh.KoyauraSakujoMenseki(bpn) = 0 Then
-                        pstr = Format(mh.TyokuYukaMenseki(bpn) + mh.TyokuKoryoHoseiMenseki(bpn), ms_Renamed.kfa)
+                        pstr = Format(mh.TyokuYukaMenseki(bpn) + mh.TyokuKoryoHoseiMenseki(bpn), ml.kfa)
                     Else
-                        pstr = ms_Renamed.lpv & Format(mh.TyokuYukaMenseki(bpn) + mh.TyokuKoryoHoseiMenseki(bpn), ms_Renamed.kfa) & ms_Renamed.Πζ & Format(mh.TyokuKoyaMenseki(bpn + 1), ms_Renamed.kfa) & ms_Renamed.lpw
+                        pstr = ml.lpv & Format(mh.TyokuYukaMenseki(bpn) + mh.TyokuKoryoHoseiMenseki(bpn), ml.kfa) & ml.Πζ & Format(mh.TyokuKoyaMenseki(bpn + 1), ml.kfa) & ml.lpw
                     End If
                 ElseIf mh.KoyauraSakujoMenseki(bpn) = 0 Then
-                    pstr = Format(mh.TyokuYukaMenseki(bpn), ms_Renamed.kfa)  '面積
+                    pstr = Format(mh.TyokuYukaMenseki(bpn), ml.kfa)  '面積
                 Else
-                    pstr = ms_Renamed.lpv & Format(mh.TyokuYukaMenseki(bpn), ms_Renamed.kfa) & ms_Renamed.Πζ & Format(mh.TyokuKoyaMenseki(bpn + 1), ms_Renamed.kfa) & ms_Renamed.lpw
+                    pstr = ml.lpv & Format(mh.TyokuYukaMenseki(bpn), ml.kfa) & ml.Πζ & Format(mh.TyokuKoyaMenseki(bpn + 1), ml.kfa) & ml.lpw
                 End If
                 ' Padded to 17 by the count from mh.mi.LenB rather than Len.
                 pstr = Space(17 - mh.mi.LenB(pstr)) & pstr
@@ -1390,9 +1393,9 @@ L2:
                 ' YaneYukaJuryoChk chooses between YukaJuryo formatted with kfa after Πη, and
                 ' the raw value after Πι.
                 If mh.YaneYukaJuryoChk Then
-                    pstr = ms_Renamed.Πη & Format(mh.YukaJuryo(1), ms_Renamed.kfa) & ms_Renamed.Πθ
+                    pstr = ml.Πη & Format(mh.YukaJuryo(1), ml.kfa) & ml.Πθ
                 Else
-                    pstr = ms_Renamed.Πι & mh.YukaJuryo(1) & ms_Renamed.Πθ
+                    pstr = ml.Πι & mh.YukaJuryo(1) & ml.Πθ
                 End If
                 ms = g.MeasureString(pstr, stFont, 1000, sf)
                 cx = mh.PLeft + 53
@@ -1404,14 +1407,14 @@ L2:
                 If mh.OmomiChk Then
                     ' Weighted product of area plus correction minus the next level's deducted
                     ' area. For example, (50 + 2 - 4) * 1.2 = 57.6.
-                    pstr = Format((mh.TyokuYukaMenseki(bpn) + mh.TyokuKoryoHoseiMenseki(bpn) - mh.TyokuKoyaMenseki(bpn + 1)) * mh.YukaJuryo(1), ms_Renamed.kfa)
+                    pstr = Format((mh.TyokuYukaMenseki(bpn) + mh.TyokuKoryoHoseiMenseki(bpn) - mh.TyokuKoyaMenseki(bpn + 1)) * mh.YukaJuryo(1), ml.kfa)
                 Else
-                    pstr = Format(mh.TyokuYukaMenseki(bpn) + mh.TyokuKoryoHoseiMenseki(bpn) - mh.TyokuKoyaMenseki(bpn + 1), ms_Renamed.kfa)
+                    pstr = Format(mh.TyokuYukaMenseki(bpn) + mh.TyokuKoryoHoseiMenseki(bpn) - mh.TyokuKoyaMenseki(bpn + 1), ml.kfa)
                 End If
             ElseIf mh.OmomiChk Then
-                pstr = Format((mh.TyokuYukaMenseki(bpn) - mh.TyokuKoyaMenseki(bpn + 1)) * mh.YukaJuryo(1), ms_Renamed.kfa)
+                pstr = Format((mh.TyokuYukaMenseki(bpn) - mh.TyokuKoyaMenseki(bpn + 1)) * mh.YukaJuryo(1), ml.kfa)
             Else
-                pstr = Format(mh.TyokuYukaMenseki(bpn) - mh.TyokuKoyaMenseki(bpn + 1), ms_Renamed.kfa)
+                pstr = Format(mh.TyokuYukaMenseki(bpn) - mh.TyokuKoyaMenseki(bpn + 1), ml.kfa)
             End If
 
             pstr = Space(10 - Len(pstr)) & pstr
@@ -1422,16 +1425,16 @@ L2:
 
             '短辺荷重
             If mh.OmomiChk Then
-                pstr = Format(mh.SumNX(bpn), ms_Renamed.lmt)
+                pstr = Format(mh.SumNX(bpn), ml.lmt)
                 pstr = Space(10 - Len(pstr)) & pstr
                 ms = g.MeasureString(pstr, stFont, 1000, sf)
                 cx = mh.PLeft + 97 - ms.Width
                 cy = tenkyokuLimit - (ms.Height / 2)
                 g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
                 If mh.YaneYukaJuryoChk Then
-                    pstr = ms_Renamed.Πη & Format(mh.YukaJuryo(1), ms_Renamed.kfa) & ms_Renamed.Πθ
+                    pstr = ml.Πη & Format(mh.YukaJuryo(1), ml.kfa) & ml.Πθ
                 Else
-                    pstr = ms_Renamed.Πι & mh.YukaJuryo(1) & ms_Renamed.Πθ
+                    pstr = ml.Πι & mh.YukaJuryo(1) & ml.Πθ
                 End If
                 ms = g.MeasureString(pstr, stFont, 1000, sf)
                 cx = mh.PLeft + 97
@@ -1441,9 +1444,9 @@ L2:
             ' Weighted NX, for example 120 * 1.2 = 144, lands at 125. Without OmomiChk, the
             ' raw SumNX goes there.
             If mh.OmomiChk Then
-                pstr = Format(mh.SumNX(bpn) * mh.YukaJuryo(1), ms_Renamed.lmt)
+                pstr = Format(mh.SumNX(bpn) * mh.YukaJuryo(1), ml.lmt)
             Else
-                pstr = Format(mh.SumNX(bpn), ms_Renamed.lmt)
+                pstr = Format(mh.SumNX(bpn), ml.lmt)
             End If
 
             pstr = Space(10 - Len(pstr)) & pstr
@@ -1454,16 +1457,16 @@ L2:
 
             '長辺荷重
             If mh.OmomiChk Then
-                pstr = Format(mh.SumNY(bpn), ms_Renamed.lmt)
+                pstr = Format(mh.SumNY(bpn), ml.lmt)
                 pstr = Space(10 - Len(pstr)) & pstr
                 ms = g.MeasureString(pstr, stFont, 1000, sf)
                 cx = mh.PLeft + 143 - ms.Width
                 cy = tenkyokuLimit - (ms.Height / 2)
                 g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
                 If mh.YaneYukaJuryoChk Then
-                    pstr = ms_Renamed.Πη & Format(mh.YukaJuryo(1), ms_Renamed.kfa) & ms_Renamed.Πθ
+                    pstr = ml.Πη & Format(mh.YukaJuryo(1), ml.kfa) & ml.Πθ
                 Else
-                    pstr = ms_Renamed.Πι & mh.YukaJuryo(1) & ms_Renamed.Πθ
+                    pstr = ml.Πι & mh.YukaJuryo(1) & ml.Πθ
                 End If
                 ms = g.MeasureString(pstr, stFont, 1000, sf)
                 cx = mh.PLeft + 143
@@ -1471,9 +1474,9 @@ L2:
                 g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
             End If
             If mh.OmomiChk Then
-                pstr = Format(mh.SumNY(bpn) * mh.YukaJuryo(1), ms_Renamed.lmt)
+                pstr = Format(mh.SumNY(bpn) * mh.YukaJuryo(1), ml.lmt)
             Else
-                pstr = Format(mh.SumNY(bpn), ms_Renamed.lmt)
+                pstr = Format(mh.SumNY(bpn), ml.lmt)
             End If
 
             pstr = Space(10 - Len(pstr)) & pstr
@@ -1493,12 +1496,12 @@ L4:
             ' as the upper level of its own pass.
             If mh.OmomiChk Then
                 If bpn = 1 Then
-                    pstr = ms_Renamed.Πκ
+                    pstr = ml.Πκ
                 ElseIf bpn = 2 Then
-                    pstr = ms_Renamed.Πδ
+                    pstr = ml.Πδ
                 End If
             Else
-                pstr = ms_Renamed.Πλ
+                pstr = ml.Πλ
             End If
             ms = g.MeasureString(pstr, stFont, 1000, sf)
             cx = mh.PLeft + 1
@@ -1512,27 +1515,27 @@ L4:
                     ' SumYukaMensekiSub(2) replacing the area when level 2 has boundary rows.
                     If bpn = 2 Then
                         If mh.KoyauraSakujoMenseki(2) = 0 Then
-                            pstr = Format(mh.TyokuYukaMenseki(2) + mh.TyokuKoryoHoseiMenseki(2), ms_Renamed.kfa)    '面積
+                            pstr = Format(mh.TyokuYukaMenseki(2) + mh.TyokuKoryoHoseiMenseki(2), ml.kfa)    '面積
                         Else
-                            pstr = ms_Renamed.lpv & Format(mh.TyokuYukaMenseki(2) + mh.TyokuKoryoHoseiMenseki(2), ms_Renamed.kfa) & ms_Renamed.Πζ & Format(mh.TyokuKoyaMenseki(3), ms_Renamed.kfa) & ms_Renamed.lpw
+                            pstr = ml.lpv & Format(mh.TyokuYukaMenseki(2) + mh.TyokuKoryoHoseiMenseki(2), ml.kfa) & ml.Πζ & Format(mh.TyokuKoyaMenseki(3), ml.kfa) & ml.lpw
                         End If
                     ElseIf iYukaKyokaiWakuChk(2) Then
-                        pstr = Format(mh.SumYukaMensekiSub(2), ms_Renamed.kfa)
+                        pstr = Format(mh.SumYukaMensekiSub(2), ml.kfa)
                     ElseIf mh.KoyauraSakujoMenseki(2) = 0 Then
-                        pstr = Format(mh.TyokuYukaMenseki(2) + mh.TyokuKoryoHoseiMenseki(2) - mh.TyokuKoryoMenseki(2), ms_Renamed.kfa)
+                        pstr = Format(mh.TyokuYukaMenseki(2) + mh.TyokuKoryoHoseiMenseki(2) - mh.TyokuKoryoMenseki(2), ml.kfa)
                     Else
-                        pstr = ms_Renamed.lpv & Format(mh.TyokuYukaMenseki(2) + mh.TyokuKoryoHoseiMenseki(2) - mh.TyokuKoryoMenseki(2), ms_Renamed.kfa) & ms_Renamed.Πζ & Format(mh.TyokuKoyaMenseki(3), ms_Renamed.kfa) & ms_Renamed.lpw
+                        pstr = ml.lpv & Format(mh.TyokuYukaMenseki(2) + mh.TyokuKoryoHoseiMenseki(2) - mh.TyokuKoryoMenseki(2), ml.kfa) & ml.Πζ & Format(mh.TyokuKoyaMenseki(3), ml.kfa) & ml.lpw
                     End If
                 ElseIf bpn = 2 Then
                     If mh.KoyauraSakujoMenseki(bpn) = 0 Then
-                        pstr = Format(mh.TyokuYukaMenseki(bpn) + mh.TyokuKoryoMenseki(bpn), ms_Renamed.kfa)   '面積
+                        pstr = Format(mh.TyokuYukaMenseki(bpn) + mh.TyokuKoryoMenseki(bpn), ml.kfa)   '面積
                     Else
-                        pstr = ms_Renamed.lpv & Format(mh.TyokuYukaMenseki(bpn) + mh.TyokuKoryoMenseki(bpn), ms_Renamed.kfa) & ms_Renamed.Πζ & Format(mh.TyokuKoyaMenseki(bpn + 1), ms_Renamed.kfa) & ms_Renamed.lpw
+                        pstr = ml.lpv & Format(mh.TyokuYukaMenseki(bpn) + mh.TyokuKoryoMenseki(bpn), ml.kfa) & ml.Πζ & Format(mh.TyokuKoyaMenseki(bpn + 1), ml.kfa) & ml.lpw
                     End If
                 ElseIf iYukaKyokaiWakuChk(2) Then
-                    pstr = Format(mh.SumYukaMensekiSub(bpn + 1), ms_Renamed.kfa)
+                    pstr = Format(mh.SumYukaMensekiSub(bpn + 1), ml.kfa)
                 Else
-                    pstr = Format(mh.TyokuYukaMenseki(bpn + 1), ms_Renamed.kfa)
+                    pstr = Format(mh.TyokuYukaMenseki(bpn + 1), ml.kfa)
                 End If
                 pstr = Space(17 - mh.mi.LenB(pstr)) & pstr
                 ms = g.MeasureString(pstr, stFont, 1000, sf)
@@ -1542,14 +1545,14 @@ L4:
 
                 If bpn = 2 Then
                     If mh.YaneYukaJuryoChk Then
-                        pstr = ms_Renamed.Πη & Format(mh.YukaJuryo(1), ms_Renamed.kfa) & ms_Renamed.Πθ
+                        pstr = ml.Πη & Format(mh.YukaJuryo(1), ml.kfa) & ml.Πθ
                     Else
-                        pstr = ms_Renamed.Πι & mh.YukaJuryo(1) & ms_Renamed.Πθ
+                        pstr = ml.Πι & mh.YukaJuryo(1) & ml.Πθ
                     End If
                 ElseIf mh.YaneYukaJuryoChk Then
-                    pstr = ms_Renamed.Πη & Format(mh.YukaJuryo(0), ms_Renamed.kfa) & ms_Renamed.Πθ
+                    pstr = ml.Πη & Format(mh.YukaJuryo(0), ml.kfa) & ml.Πθ
                 Else
-                    pstr = ms_Renamed.Πι & mh.YukaJuryo(0) & ms_Renamed.Πθ
+                    pstr = ml.Πι & mh.YukaJuryo(0) & ml.Πθ
                 End If
                 ms = g.MeasureString(pstr, stFont, 1000, sf)
                 cx = mh.PLeft + 53
@@ -1561,48 +1564,48 @@ L4:
                 If mh.YukamensekiKoryoChk Then
                     If bpn = 2 Then
                         If mh.KoyauraSakujoMenseki(bpn) = 0 Then
-                            pstr = Format((mh.TyokuYukaMenseki(bpn) + mh.TyokuKoryoHoseiMenseki(bpn)) * mh.YukaJuryo(1), ms_Renamed.kfa)
+                            pstr = Format((mh.TyokuYukaMenseki(bpn) + mh.TyokuKoryoHoseiMenseki(bpn)) * mh.YukaJuryo(1), ml.kfa)
                         Else
-                            pstr = Format((mh.TyokuYukaMenseki(bpn) + mh.TyokuKoryoHoseiMenseki(bpn) - mh.TyokuKoyaMenseki(bpn + 1)) * mh.YukaJuryo(1), ms_Renamed.kfa)
+                            pstr = Format((mh.TyokuYukaMenseki(bpn) + mh.TyokuKoryoHoseiMenseki(bpn) - mh.TyokuKoyaMenseki(bpn + 1)) * mh.YukaJuryo(1), ml.kfa)
                         End If
                     ElseIf iYukaKyokaiWakuChk(2) Then
-                        pstr = Format(mh.SumYukaMensekiSub(2) * mh.YukaJuryo(0), ms_Renamed.kfa)
+                        pstr = Format(mh.SumYukaMensekiSub(2) * mh.YukaJuryo(0), ml.kfa)
                     Else
-                        pstr = Format((mh.TyokuYukaMenseki(bpn + 1) + mh.TyokuKoryoHoseiMenseki(bpn + 1) - mh.TyokuKoryoMenseki(bpn + 1)) * mh.YukaJuryo(0), ms_Renamed.kfa)
+                        pstr = Format((mh.TyokuYukaMenseki(bpn + 1) + mh.TyokuKoryoHoseiMenseki(bpn + 1) - mh.TyokuKoryoMenseki(bpn + 1)) * mh.YukaJuryo(0), ml.kfa)
                     End If
                 ElseIf bpn = 2 Then
                     If mh.KoyauraSakujoMenseki(bpn) = 0 Then
-                        pstr = Format((mh.TyokuYukaMenseki(2) + mh.TyokuKoryoMenseki(2)) * mh.YukaJuryo(1), ms_Renamed.kfa)
+                        pstr = Format((mh.TyokuYukaMenseki(2) + mh.TyokuKoryoMenseki(2)) * mh.YukaJuryo(1), ml.kfa)
                     Else
-                        pstr = Format((mh.TyokuYukaMenseki(2) + mh.TyokuKoryoMenseki(2) - mh.TyokuKoyaMenseki(2)) * mh.YukaJuryo(1), ms_Renamed.kfa)
+                        pstr = Format((mh.TyokuYukaMenseki(2) + mh.TyokuKoryoMenseki(2) - mh.TyokuKoyaMenseki(2)) * mh.YukaJuryo(1), ml.kfa)
                     End If
                 ElseIf iYukaKyokaiWakuChk(2) Then
-                    pstr = Format(mh.SumYukaMensekiSub(bpn + 1) * mh.YukaJuryo(0), ms_Renamed.kfa)
+                    pstr = Format(mh.SumYukaMensekiSub(bpn + 1) * mh.YukaJuryo(0), ml.kfa)
                 Else
-                    pstr = Format(mh.TyokuYukaMenseki(bpn + 1) * mh.YukaJuryo(0), ms_Renamed.kfa)
+                    pstr = Format(mh.TyokuYukaMenseki(bpn + 1) * mh.YukaJuryo(0), ml.kfa)
                 End If
             ElseIf mh.YukamensekiKoryoChk Then
                 If bpn = 2 Then
                     If mh.KoyauraSakujoMenseki(bpn) = 0 Then
-                        pstr = Format(mh.TyokuYukaMenseki(bpn) + mh.TyokuKoryoHoseiMenseki(bpn), ms_Renamed.kfa)
+                        pstr = Format(mh.TyokuYukaMenseki(bpn) + mh.TyokuKoryoHoseiMenseki(bpn), ml.kfa)
                     Else
-                        pstr = Format(mh.TyokuYukaMenseki(bpn) + mh.TyokuKoryoHoseiMenseki(bpn) - mh.TyokuKoyaMenseki(bpn + 1), ms_Renamed.kfa)
+                        pstr = Format(mh.TyokuYukaMenseki(bpn) + mh.TyokuKoryoHoseiMenseki(bpn) - mh.TyokuKoyaMenseki(bpn + 1), ml.kfa)
                     End If
                 ElseIf iYukaKyokaiWakuChk(2) Then
-                    pstr = Format(mh.SumYukaMensekiSub(2), ms_Renamed.kfa)
+                    pstr = Format(mh.SumYukaMensekiSub(2), ml.kfa)
                 Else
-                    pstr = Format(mh.TyokuYukaMenseki(bpn + 1) + mh.TyokuKoryoHoseiMenseki(bpn + 1) - mh.TyokuKoryoMenseki(bpn + 1), ms_Renamed.kfa)
+                    pstr = Format(mh.TyokuYukaMenseki(bpn + 1) + mh.TyokuKoryoHoseiMenseki(bpn + 1) - mh.TyokuKoryoMenseki(bpn + 1), ml.kfa)
                 End If
             ElseIf bpn = 2 Then
                 If mh.KoyauraSakujoMenseki(bpn) = 0 Then
-                    pstr = Format(mh.TyokuYukaMenseki(2) + mh.TyokuKoryoMenseki(2), ms_Renamed.kfa)
+                    pstr = Format(mh.TyokuYukaMenseki(2) + mh.TyokuKoryoMenseki(2), ml.kfa)
                 Else
-                    pstr = Format(mh.TyokuYukaMenseki(2) + mh.TyokuKoryoMenseki(2) - mh.TyokuKoyaMenseki(2), ms_Renamed.kfa)
+                    pstr = Format(mh.TyokuYukaMenseki(2) + mh.TyokuKoryoMenseki(2) - mh.TyokuKoyaMenseki(2), ml.kfa)
                 End If
             ElseIf iYukaKyokaiWakuChk(2) Then
-                pstr = Format(mh.SumYukaMensekiSub(bpn + 1), ms_Renamed.kfa)
+                pstr = Format(mh.SumYukaMensekiSub(bpn + 1), ml.kfa)
             Else
-                pstr = Format(mh.TyokuYukaMenseki(bpn + 1), ms_Renamed.kfa)
+                pstr = Format(mh.TyokuYukaMenseki(bpn + 1), ml.kfa)
             End If
 
             pstr = Space(10 - Len(pstr)) & pstr
@@ -1616,12 +1619,12 @@ L4:
             If mh.OmomiChk Then
                 If bpn = 2 Then
                     If mh.YukamensekiKoryoChk Then
-                        pstr = Format(mh.SumNX(2), ms_Renamed.lmt)
+                        pstr = Format(mh.SumNX(2), ml.lmt)
                     Else
-                        pstr = Format(mh.SumNX(2) + mh.SumNXDSub(2), ms_Renamed.lmt)
+                        pstr = Format(mh.SumNX(2) + mh.SumNXDSub(2), ml.lmt)
                     End If
                 Else
-                    pstr = Format(mh.SumNXSub(bpn + 1), ms_Renamed.lmt)
+                    pstr = Format(mh.SumNXSub(bpn + 1), ml.lmt)
                 End If
                 pstr = Space(10 - Len(pstr)) & pstr
                 ms = g.MeasureString(pstr, stFont, 1000, sf)
@@ -1631,14 +1634,14 @@ L4:
 
                 If bpn = 2 Then
                     If mh.YaneYukaJuryoChk Then
-                        pstr = ms_Renamed.Πη & Format(mh.YukaJuryo(1), ms_Renamed.kfa) & ms_Renamed.Πθ
+                        pstr = ml.Πη & Format(mh.YukaJuryo(1), ml.kfa) & ml.Πθ
                     Else
-                        pstr = ms_Renamed.Πι & mh.YukaJuryo(1) & ms_Renamed.Πθ
+                        pstr = ml.Πι & mh.YukaJuryo(1) & ml.Πθ
                     End If
                 ElseIf mh.YaneYukaJuryoChk Then
-                    pstr = ms_Renamed.Πη & Format(mh.YukaJuryo(0), ms_Renamed.kfa) & ms_Renamed.Πθ
+                    pstr = ml.Πη & Format(mh.YukaJuryo(0), ml.kfa) & ml.Πθ
                 Else
-                    pstr = ms_Renamed.Πι & mh.YukaJuryo(0) & ms_Renamed.Πθ
+                    pstr = ml.Πι & mh.YukaJuryo(0) & ml.Πθ
                 End If
                 ms = g.MeasureString(pstr, stFont, 1000, sf)
                 cx = mh.PLeft + 97
@@ -1649,21 +1652,21 @@ L4:
             If mh.OmomiChk Then
                 If bpn = 2 Then
                     If mh.YukamensekiKoryoChk Then
-                        pstr = Format(mh.SumNX(2) * mh.YukaJuryo(1), ms_Renamed.lmt)
+                        pstr = Format(mh.SumNX(2) * mh.YukaJuryo(1), ml.lmt)
                     Else
-                        pstr = Format((mh.SumNX(2) + mh.SumNXDSub(2)) * mh.YukaJuryo(1), ms_Renamed.lmt)
+                        pstr = Format((mh.SumNX(2) + mh.SumNXDSub(2)) * mh.YukaJuryo(1), ml.lmt)
                     End If
                 Else
-                    pstr = Format(mh.SumNXSub(bpn + 1) * mh.YukaJuryo(0), ms_Renamed.lmt)
+                    pstr = Format(mh.SumNXSub(bpn + 1) * mh.YukaJuryo(0), ml.lmt)
                 End If
             ElseIf bpn = 2 Then
                 If mh.YukamensekiKoryoChk Then
-                    pstr = Format(mh.SumNX(2), ms_Renamed.lmt)
+                    pstr = Format(mh.SumNX(2), ml.lmt)
                 Else
-                    pstr = Format(mh.SumNX(2) + mh.SumNXDSub(2), ms_Renamed.lmt)
+                    pstr = Format(mh.SumNX(2) + mh.SumNXDSub(2), ml.lmt)
                 End If
             Else
-                pstr = Format(mh.SumNXSub(bpn + 1), ms_Renamed.lmt)
+                pstr = Format(mh.SumNXSub(bpn + 1), ml.lmt)
             End If
             pstr = Space(10 - Len(pstr)) & pstr
             ms = g.MeasureString(pstr, stFont, 1000, sf)
@@ -1674,12 +1677,12 @@ L4:
             If mh.OmomiChk Then
                 If bpn = 2 Then
                     If mh.YukamensekiKoryoChk Then
-                        pstr = Format(mh.SumNY(2), ms_Renamed.lmt)
+                        pstr = Format(mh.SumNY(2), ml.lmt)
                     Else
-                        pstr = Format(mh.SumNY(2) + mh.SumNYDSub(2), ms_Renamed.lmt)
+                        pstr = Format(mh.SumNY(2) + mh.SumNYDSub(2), ml.lmt)
                     End If
                 Else
-                    pstr = Format(mh.SumNYSub(bpn + 1), ms_Renamed.lmt)
+                    pstr = Format(mh.SumNYSub(bpn + 1), ml.lmt)
                 End If
                 pstr = Space(10 - Len(pstr)) & pstr
                 ms = g.MeasureString(pstr, stFont, 1000, sf)
@@ -1689,14 +1692,14 @@ L4:
 
                 If bpn = 2 Then
                     If mh.YaneYukaJuryoChk Then
-                        pstr = ms_Renamed.Πη & Format(mh.YukaJuryo(1), ms_Renamed.kfa) & ms_Renamed.Πθ
+                        pstr = ml.Πη & Format(mh.YukaJuryo(1), ml.kfa) & ml.Πθ
                     Else
-                        pstr = ms_Renamed.Πι & mh.YukaJuryo(1) & ms_Renamed.Πθ
+                        pstr = ml.Πι & mh.YukaJuryo(1) & ml.Πθ
                     End If
                 ElseIf mh.YaneYukaJuryoChk Then
-                    pstr = ms_Renamed.Πη & Format(mh.YukaJuryo(0), ms_Renamed.kfa) & ms_Renamed.Πθ
+                    pstr = ml.Πη & Format(mh.YukaJuryo(0), ml.kfa) & ml.Πθ
                 Else
-                    pstr = ms_Renamed.Πι & mh.YukaJuryo(0) & ms_Renamed.Πθ
+                    pstr = ml.Πι & mh.YukaJuryo(0) & ml.Πθ
                 End If
                 ms = g.MeasureString(pstr, stFont, 1000, sf)
                 cx = mh.PLeft + 143
@@ -1707,21 +1710,21 @@ L4:
             If mh.OmomiChk Then
                 If bpn = 2 Then
                     If mh.YukamensekiKoryoChk Then
-                        pstr = Format(mh.SumNY(2) * mh.YukaJuryo(1), ms_Renamed.lmt)
+                        pstr = Format(mh.SumNY(2) * mh.YukaJuryo(1), ml.lmt)
                     Else
-                        pstr = Format((mh.SumNY(2) + mh.SumNYDSub(2)) * mh.YukaJuryo(1), ms_Renamed.lmt)
+                        pstr = Format((mh.SumNY(2) + mh.SumNYDSub(2)) * mh.YukaJuryo(1), ml.lmt)
                     End If
                 Else
-                    pstr = Format(mh.SumNYSub(bpn + 1) * mh.YukaJuryo(0), ms_Renamed.lmt)
+                    pstr = Format(mh.SumNYSub(bpn + 1) * mh.YukaJuryo(0), ml.lmt)
                 End If
             ElseIf bpn = 2 Then
                 If mh.YukamensekiKoryoChk Then
-                    pstr = Format(mh.SumNY(2), ms_Renamed.lmt)
+                    pstr = Format(mh.SumNY(2), ml.lmt)
                 Else
-                    pstr = Format(mh.SumNY(2) + mh.SumNYDSub(2), ms_Renamed.lmt)
+                    pstr = Format(mh.SumNY(2) + mh.SumNYDSub(2), ml.lmt)
                 End If
             Else
-                pstr = Format(mh.SumNYSub(bpn + 1), ms_Renamed.lmt)
+                pstr = Format(mh.SumNYSub(bpn + 1), ml.lmt)
             End If
             pstr = Space(10 - Len(pstr)) & pstr
             ms = g.MeasureString(pstr, stFont, 1000, sf)
@@ -1739,9 +1742,9 @@ L4:
                 tenkyokuLimit = tenkyokuLimit + 3
 
                 If mh.OmomiChk Then
-                    pstr = ms_Renamed.Πμ
+                    pstr = ml.Πμ
                 Else
-                    pstr = ms_Renamed.Πν
+                    pstr = ml.Πν
                 End If
                 ms = g.MeasureString(pstr, stFont, 1000, sf)
                 cx = mh.PLeft + 1
@@ -1752,17 +1755,17 @@ L4:
                     If mh.YukamensekiKoryoChk Then
                         If iYukaKyokaiWakuChk(3) Then
                             If mh.KoyauraSakujoMenseki(3) = 0 Then
-                                pstr = Format(mh.SumYukaMensekiSub(3), ms_Renamed.kfa)    '面積
+                                pstr = Format(mh.SumYukaMensekiSub(3), ml.kfa)    '面積
                             Else
-                                pstr = ms_Renamed.lpv & Format(mh.SumYukaMensekiSub(3), ms_Renamed.kfa) & ms_Renamed.Πζ & Format(mh.TyokuKoyaMenseki(3), ms_Renamed.kfa) & ms_Renamed.lpw
+                                pstr = ml.lpv & Format(mh.SumYukaMensekiSub(3), ml.kfa) & ml.Πζ & Format(mh.TyokuKoyaMenseki(3), ml.kfa) & ml.lpw
                             End If
                         Else
-                            pstr = Format(mh.TyokuYukaMenseki(3) - mh.TyokuKoryoMenseki(3), ms_Renamed.kfa)   '面積
+                            pstr = Format(mh.TyokuYukaMenseki(3) - mh.TyokuKoryoMenseki(3), ml.kfa)   '面積
                         End If
                     ElseIf iYukaKyokaiWakuChk(3) Then
-                        pstr = Format(mh.SumYukaMensekiSub(3), ms_Renamed.kfa)    '面積
+                        pstr = Format(mh.SumYukaMensekiSub(3), ml.kfa)    '面積
                     Else
-                        pstr = Format(mh.TyokuYukaMenseki(3), ms_Renamed.kfa)   '面積
+                        pstr = Format(mh.TyokuYukaMenseki(3), ml.kfa)   '面積
                     End If
 
                     pstr = Space(17 - mh.mi.LenB(pstr)) & pstr
@@ -1775,14 +1778,14 @@ L4:
                     ' lower level.
                     If bpn = 2 Then
                         If mh.YaneYukaJuryoChk Then
-                            pstr = ms_Renamed.Πη & Format(mh.YukaJuryo(0), ms_Renamed.kfa) & ms_Renamed.Πθ
+                            pstr = ml.Πη & Format(mh.YukaJuryo(0), ml.kfa) & ml.Πθ
                         Else
-                            pstr = ms_Renamed.Πι & mh.YukaJuryo(0) & ms_Renamed.Πθ
+                            pstr = ml.Πι & mh.YukaJuryo(0) & ml.Πθ
                         End If
                     ElseIf mh.YaneYukaJuryoChk Then
-                        pstr = ms_Renamed.Πη & Format(mh.YukaJuryo(0), ms_Renamed.kfa) & ms_Renamed.Πθ
+                        pstr = ml.Πη & Format(mh.YukaJuryo(0), ml.kfa) & ml.Πθ
                     Else
-                        pstr = ms_Renamed.Πι & mh.YukaJuryo(0) & ms_Renamed.Πθ
+                        pstr = ml.Πι & mh.YukaJuryo(0) & ml.Πθ
                     End If
 
                     ms = g.MeasureString(pstr, stFont, 1000, sf)
@@ -1793,14 +1796,14 @@ L4:
 
                 If mh.OmomiChk Then
                     If iYukaKyokaiWakuChk(3) Then
-                        pstr = Format(mh.SumYukaMensekiSub(3) * mh.YukaJuryo(0), ms_Renamed.kfa)
+                        pstr = Format(mh.SumYukaMensekiSub(3) * mh.YukaJuryo(0), ml.kfa)
                     Else
-                        pstr = Format((mh.TyokuYukaMenseki(3) - mh.TyokuKoryoMenseki(3)) * mh.YukaJuryo(0), ms_Renamed.kfa)
+                        pstr = Format((mh.TyokuYukaMenseki(3) - mh.TyokuKoryoMenseki(3)) * mh.YukaJuryo(0), ml.kfa)
                     End If
                 ElseIf iYukaKyokaiWakuChk(3) Then
-                    pstr = Format(mh.SumYukaMensekiSub(3), ms_Renamed.kfa)
+                    pstr = Format(mh.SumYukaMensekiSub(3), ml.kfa)
                 Else
-                    pstr = Format(mh.TyokuYukaMenseki(3) - mh.TyokuKoryoMenseki(3), ms_Renamed.kfa)
+                    pstr = Format(mh.TyokuYukaMenseki(3) - mh.TyokuKoryoMenseki(3), ml.kfa)
                 End If
 
                 pstr = Space(10 - Len(pstr)) & pstr
@@ -1812,9 +1815,9 @@ L4:
                 If mh.OmomiChk Then
                     ' bpn + 1 for bpn 2 and bpn + 2 for bpn 1 both read level 3.
                     If bpn = 2 Then
-                        pstr = Format(mh.SumNXSub(bpn + 1), ms_Renamed.lmt)
+                        pstr = Format(mh.SumNXSub(bpn + 1), ml.lmt)
                     Else
-                        pstr = Format(mh.SumNXSub(bpn + 2), ms_Renamed.lmt)
+                        pstr = Format(mh.SumNXSub(bpn + 2), ml.lmt)
                     End If
                     pstr = Space(10 - Len(pstr)) & pstr
                     ms = g.MeasureString(pstr, stFont, 1000, sf)
@@ -1824,14 +1827,14 @@ L4:
 
                     If bpn = 2 Then
                         If mh.YaneYukaJuryoChk Then
-                            pstr = ms_Renamed.Πη & Format(mh.YukaJuryo(0), ms_Renamed.kfa) & ms_Renamed.Πθ
+                            pstr = ml.Πη & Format(mh.YukaJuryo(0), ml.kfa) & ml.Πθ
                         Else
-                            pstr = ms_Renamed.Πι & mh.YukaJuryo(0) & ms_Renamed.Πθ
+                            pstr = ml.Πι & mh.YukaJuryo(0) & ml.Πθ
                         End If
                     ElseIf mh.YaneYukaJuryoChk Then
-                        pstr = ms_Renamed.Πη & Format(mh.YukaJuryo(0), ms_Renamed.kfa) & ms_Renamed.Πθ
+                        pstr = ml.Πη & Format(mh.YukaJuryo(0), ml.kfa) & ml.Πθ
                     Else
-                        pstr = ms_Renamed.Πι & mh.YukaJuryo(0) & ms_Renamed.Πθ
+                        pstr = ml.Πι & mh.YukaJuryo(0) & ml.Πθ
                     End If
                     ms = g.MeasureString(pstr, stFont, 1000, sf)
                     cx = mh.PLeft + 97
@@ -1841,14 +1844,14 @@ L4:
 
                 If mh.OmomiChk Then
                     If bpn = 2 Then
-                        pstr = Format(mh.SumNXSub(bpn + 1) * mh.YukaJuryo(0), ms_Renamed.lmt)
+                        pstr = Format(mh.SumNXSub(bpn + 1) * mh.YukaJuryo(0), ml.lmt)
                     Else
-                        pstr = Format(mh.SumNXSub(bpn + 2) * mh.YukaJuryo(0), ms_Renamed.lmt)
+                        pstr = Format(mh.SumNXSub(bpn + 2) * mh.YukaJuryo(0), ml.lmt)
                     End If
                 ElseIf bpn = 2 Then
-                    pstr = Format(mh.SumNXSub(bpn + 1), ms_Renamed.lmt)
+                    pstr = Format(mh.SumNXSub(bpn + 1), ml.lmt)
                 Else
-                    pstr = Format(mh.SumNXSub(bpn + 2), ms_Renamed.lmt)
+                    pstr = Format(mh.SumNXSub(bpn + 2), ml.lmt)
                 End If
                 pstr = Space(10 - Len(pstr)) & pstr
                 ms = g.MeasureString(pstr, stFont, 1000, sf)
@@ -1858,9 +1861,9 @@ L4:
 
                 If mh.OmomiChk Then
                     If bpn = 2 Then
-                        pstr = Format(mh.SumNYSub(bpn + 1), ms_Renamed.lmt)
+                        pstr = Format(mh.SumNYSub(bpn + 1), ml.lmt)
                     Else
-                        pstr = Format(mh.SumNYSub(bpn + 2), ms_Renamed.lmt)
+                        pstr = Format(mh.SumNYSub(bpn + 2), ml.lmt)
                     End If
                     pstr = Space(10 - Len(pstr)) & pstr
                     ms = g.MeasureString(pstr, stFont, 1000, sf)
@@ -1870,14 +1873,14 @@ L4:
 
                     If bpn = 2 Then
                         If mh.YaneYukaJuryoChk Then
-                            pstr = ms_Renamed.Πη & Format(mh.YukaJuryo(0), ms_Renamed.kfa) & ms_Renamed.Πθ
+                            pstr = ml.Πη & Format(mh.YukaJuryo(0), ml.kfa) & ml.Πθ
                         Else
-                            pstr = ms_Renamed.Πι & mh.YukaJuryo(0) & ms_Renamed.Πθ
+                            pstr = ml.Πι & mh.YukaJuryo(0) & ml.Πθ
                         End If
                     ElseIf mh.YaneYukaJuryoChk Then
-                        pstr = ms_Renamed.Πη & Format(mh.YukaJuryo(0), ms_Renamed.kfa) & ms_Renamed.Πθ
+                        pstr = ml.Πη & Format(mh.YukaJuryo(0), ml.kfa) & ml.Πθ
                     Else
-                        pstr = ms_Renamed.Πι & mh.YukaJuryo(0) & ms_Renamed.Πθ
+                        pstr = ml.Πι & mh.YukaJuryo(0) & ml.Πθ
                     End If
                     ms = g.MeasureString(pstr, stFont, 1000, sf)
                     cx = mh.PLeft + 143
@@ -1887,14 +1890,14 @@ L4:
 
                 If mh.OmomiChk Then
                     If bpn = 2 Then
-                        pstr = Format(mh.SumNYSub(bpn + 1) * mh.YukaJuryo(0), ms_Renamed.lmt)
+                        pstr = Format(mh.SumNYSub(bpn + 1) * mh.YukaJuryo(0), ml.lmt)
                     Else
-                        pstr = Format(mh.SumNYSub(bpn + 2) * mh.YukaJuryo(0), ms_Renamed.lmt)
+                        pstr = Format(mh.SumNYSub(bpn + 2) * mh.YukaJuryo(0), ml.lmt)
                     End If
                 ElseIf bpn = 2 Then
-                    pstr = Format(mh.SumNYSub(bpn + 1), ms_Renamed.lmt)
+                    pstr = Format(mh.SumNYSub(bpn + 1), ml.lmt)
                 Else
-                    pstr = Format(mh.SumNYSub(bpn + 2), ms_Renamed.lmt)
+                    pstr = Format(mh.SumNYSub(bpn + 2), ml.lmt)
                 End If
                 pstr = Space(10 - Len(pstr)) & pstr
                 ms = g.MeasureString(pstr, stFont, 1000, sf)
@@ -1911,16 +1914,16 @@ L4:
             ' Grand total row: the label, ms_Renamed.Ππ right-aligned at 64, then the summed
             ' area at 79 and the summed loads at 125 and 174.
             If mh.OmomiChk Then
-                pstr = ms_Renamed.Πξ
+                pstr = ml.Πξ
             Else
-                pstr = ms_Renamed.Πο
+                pstr = ml.Πο
             End If
             ms = g.MeasureString(pstr, stFont, 1000, sf)
             cx = mh.PLeft + 1
             cy = tenkyokuLimit - (ms.Height / 2)
             g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
 
-            pstr = ms_Renamed.Ππ
+            pstr = ml.Ππ
             ms = g.MeasureString(pstr, stFont, 1000, sf)
             cx = mh.PLeft + 64 - ms.Width
             cy = tenkyokuLimit - (ms.Height / 2)
@@ -1935,97 +1938,97 @@ L4:
                         ' When level 2 or level 3 has boundary rows, the lower levels use
                         ' SumYukaMensekiSub instead of TyokuYukaMenseki and its corrections.
                         If iYukaKyokaiWakuChk(2) Or iYukaKyokaiWakuChk(3) Then
-                            pstr = Format(mh.SumYukaMensekiSub(2) * mh.YukaJuryo(0) + (mh.SumYukaMenseki(1) + mh.SumKoryoHoseiMenseki(1) - mh.KoyauraSakujoMenseki(1)) * mh.YukaJuryo(1), ms_Renamed.kfa)
+                            pstr = Format(mh.SumYukaMensekiSub(2) * mh.YukaJuryo(0) + (mh.SumYukaMenseki(1) + mh.SumKoryoHoseiMenseki(1) - mh.KoyauraSakujoMenseki(1)) * mh.YukaJuryo(1), ml.kfa)
                         Else
-                            pstr = Format((mh.TyokuYukaMenseki(2) - mh.TyokuKoryoMenseki(2)) * mh.YukaJuryo(0) + (mh.TyokuYukaMenseki(1) + mh.TyokuKoryoHoseiMenseki(1) - mh.TyokuKoyaMenseki(1)) * mh.YukaJuryo(1), ms_Renamed.kfa)
+                            pstr = Format((mh.TyokuYukaMenseki(2) - mh.TyokuKoryoMenseki(2)) * mh.YukaJuryo(0) + (mh.TyokuYukaMenseki(1) + mh.TyokuKoryoHoseiMenseki(1) - mh.TyokuKoyaMenseki(1)) * mh.YukaJuryo(1), ml.kfa)
                         End If
                     ElseIf mh.Kaidate = 2 Then
                         If iYukaKyokaiWakuChk(2) Or iYukaKyokaiWakuChk(3) Then
                             If bpn = 1 Then
-                                pstr = Format((mh.TyokuYukaMenseki(1) + mh.TyokuKoryoHoseiMenseki(1) - mh.TyokuKoyaMenseki(1)) * mh.YukaJuryo(1) + mh.SumYukaMensekiSub(2) * mh.YukaJuryo(0) + mh.SumYukaMensekiSub(3) * mh.YukaJuryo(0), ms_Renamed.kfa)
+                                pstr = Format((mh.TyokuYukaMenseki(1) + mh.TyokuKoryoHoseiMenseki(1) - mh.TyokuKoyaMenseki(1)) * mh.YukaJuryo(1) + mh.SumYukaMensekiSub(2) * mh.YukaJuryo(0) + mh.SumYukaMensekiSub(3) * mh.YukaJuryo(0), ml.kfa)
                             End If
                             If bpn = 2 Then
-                                pstr = Format((mh.TyokuYukaMenseki(2) + mh.TyokuKoryoHoseiMenseki(2) - mh.TyokuKoyaMenseki(2)) * mh.YukaJuryo(1) + mh.SumYukaMensekiSub(3) * mh.YukaJuryo(0), ms_Renamed.kfa)
+                                pstr = Format((mh.TyokuYukaMenseki(2) + mh.TyokuKoryoHoseiMenseki(2) - mh.TyokuKoyaMenseki(2)) * mh.YukaJuryo(1) + mh.SumYukaMensekiSub(3) * mh.YukaJuryo(0), ml.kfa)
                             End If
                         Else
                             If bpn = 1 Then
-                                pstr = Format((mh.TyokuYukaMenseki(1) + mh.TyokuKoryoHoseiMenseki(1) - mh.TyokuKoyaMenseki(1)) * mh.YukaJuryo(1) + (mh.TyokuYukaMenseki(2) + mh.TyokuKoryoHoseiMenseki(2) - mh.TyokuKoryoMenseki(2)) * mh.YukaJuryo(0) + (mh.TyokuYukaMenseki(3) - mh.TyokuKoryoMenseki(3)) * mh.YukaJuryo(0), ms_Renamed.kfa)
+                                pstr = Format((mh.TyokuYukaMenseki(1) + mh.TyokuKoryoHoseiMenseki(1) - mh.TyokuKoyaMenseki(1)) * mh.YukaJuryo(1) + (mh.TyokuYukaMenseki(2) + mh.TyokuKoryoHoseiMenseki(2) - mh.TyokuKoryoMenseki(2)) * mh.YukaJuryo(0) + (mh.TyokuYukaMenseki(3) - mh.TyokuKoryoMenseki(3)) * mh.YukaJuryo(0), ml.kfa)
                             End If
                             If bpn = 2 Then
-                                pstr = Format((mh.TyokuYukaMenseki(2) + mh.TyokuKoryoHoseiMenseki(2) - mh.TyokuKoyaMenseki(2)) * mh.YukaJuryo(1) + (mh.TyokuYukaMenseki(3) + mh.TyokuKoryoHoseiMenseki(3) - mh.TyokuKoryoMenseki(3)) * mh.YukaJuryo(0), ms_Renamed.kfa)
+                                pstr = Format((mh.TyokuYukaMenseki(2) + mh.TyokuKoryoHoseiMenseki(2) - mh.TyokuKoyaMenseki(2)) * mh.YukaJuryo(1) + (mh.TyokuYukaMenseki(3) + mh.TyokuKoryoHoseiMenseki(3) - mh.TyokuKoryoMenseki(3)) * mh.YukaJuryo(0), ml.kfa)
                             End If
                         End If
                     End If
                 ElseIf mh.Kaidate = 1 Then
                     If iYukaKyokaiWakuChk(2) Or iYukaKyokaiWakuChk(3) Then
-                        pstr = Format(mh.SumYukaMensekiSub(2) * mh.YukaJuryo(0) + (mh.SumYukaMenseki(1) - mh.KoyauraSakujoMenseki(1)) * mh.YukaJuryo(1), ms_Renamed.kfa)
+                        pstr = Format(mh.SumYukaMensekiSub(2) * mh.YukaJuryo(0) + (mh.SumYukaMenseki(1) - mh.KoyauraSakujoMenseki(1)) * mh.YukaJuryo(1), ml.kfa)
                     Else
-                        pstr = Format(mh.TyokuYukaMenseki(2) * mh.YukaJuryo(0) + (mh.TyokuYukaMenseki(1) - mh.TyokuKoyaMenseki(1)) * mh.YukaJuryo(1), ms_Renamed.kfa)
+                        pstr = Format(mh.TyokuYukaMenseki(2) * mh.YukaJuryo(0) + (mh.TyokuYukaMenseki(1) - mh.TyokuKoyaMenseki(1)) * mh.YukaJuryo(1), ml.kfa)
                     End If
                 ElseIf mh.Kaidate = 2 Then
                     If iYukaKyokaiWakuChk(2) Or iYukaKyokaiWakuChk(3) Then
                         If bpn = 1 Then
-                            pstr = Format((mh.TyokuYukaMenseki(1) + mh.TyokuKoryoHoseiMenseki(1) - mh.TyokuKoyaMenseki(1)) * mh.YukaJuryo(1) + mh.SumYukaMensekiSub(2) * mh.YukaJuryo(0) + mh.SumYukaMensekiSub(3) * mh.YukaJuryo(0), ms_Renamed.kfa)
+                            pstr = Format((mh.TyokuYukaMenseki(1) + mh.TyokuKoryoHoseiMenseki(1) - mh.TyokuKoyaMenseki(1)) * mh.YukaJuryo(1) + mh.SumYukaMensekiSub(2) * mh.YukaJuryo(0) + mh.SumYukaMensekiSub(3) * mh.YukaJuryo(0), ml.kfa)
                         End If
                         If bpn = 2 Then
                             ' With Kaidate 2 on the level 2 pass and boundary rows present,
                             ' level 2 adds SumYukaMensekiDSub(2), and both levels subtract
                             ' their KoyauraSakujoMenseki.
-                            pstr = Format((mh.SumYukaMenseki(2) + mh.SumYukaMensekiDSub(2) - mh.KoyauraSakujoMenseki(2)) * mh.YukaJuryo(1) + (mh.SumYukaMensekiSub(3) - mh.KoyauraSakujoMenseki(3)) * mh.YukaJuryo(0), ms_Renamed.kfa)
+                            pstr = Format((mh.SumYukaMenseki(2) + mh.SumYukaMensekiDSub(2) - mh.KoyauraSakujoMenseki(2)) * mh.YukaJuryo(1) + (mh.SumYukaMensekiSub(3) - mh.KoyauraSakujoMenseki(3)) * mh.YukaJuryo(0), ml.kfa)
                         End If
                     Else
                         If bpn = 1 Then
-                            pstr = Format((mh.TyokuYukaMenseki(1) - mh.TyokuKoyaMenseki(1)) * mh.YukaJuryo(1) + mh.TyokuYukaMenseki(2) * mh.YukaJuryo(0) + mh.TyokuYukaMenseki(3) * mh.YukaJuryo(0), ms_Renamed.kfa)
+                            pstr = Format((mh.TyokuYukaMenseki(1) - mh.TyokuKoyaMenseki(1)) * mh.YukaJuryo(1) + mh.TyokuYukaMenseki(2) * mh.YukaJuryo(0) + mh.TyokuYukaMenseki(3) * mh.YukaJuryo(0), ml.kfa)
                         End If
                         If bpn = 2 Then
-                            pstr = Format((mh.TyokuYukaMenseki(2) + mh.TyokuKoryoMenseki(2) - mh.TyokuKoyaMenseki(2)) * mh.YukaJuryo(1) + (mh.TyokuYukaMenseki(3) - mh.TyokuKoyaMenseki(3)) * mh.YukaJuryo(0), ms_Renamed.kfa)
+                            pstr = Format((mh.TyokuYukaMenseki(2) + mh.TyokuKoryoMenseki(2) - mh.TyokuKoyaMenseki(2)) * mh.YukaJuryo(1) + (mh.TyokuYukaMenseki(3) - mh.TyokuKoyaMenseki(3)) * mh.YukaJuryo(0), ml.kfa)
                         End If
                     End If
                 End If
             ElseIf mh.YukamensekiKoryoChk Then
                 If mh.Kaidate = 1 Then
                     If iYukaKyokaiWakuChk(2) Or iYukaKyokaiWakuChk(3) Then
-                        pstr = Format(mh.SumYukaMensekiSub(2) + (mh.SumYukaMenseki(1) + mh.SumKoryoHoseiMenseki(1) - mh.KoyauraSakujoMenseki(1)), ms_Renamed.kfa)
+                        pstr = Format(mh.SumYukaMensekiSub(2) + (mh.SumYukaMenseki(1) + mh.SumKoryoHoseiMenseki(1) - mh.KoyauraSakujoMenseki(1)), ml.kfa)
                     Else
-                        pstr = Format((mh.TyokuYukaMenseki(2) - mh.TyokuKoryoMenseki(2)) + (mh.TyokuYukaMenseki(1) + mh.TyokuKoryoHoseiMenseki(1) - mh.TyokuKoyaMenseki(1)), ms_Renamed.kfa)
+                        pstr = Format((mh.TyokuYukaMenseki(2) - mh.TyokuKoryoMenseki(2)) + (mh.TyokuYukaMenseki(1) + mh.TyokuKoryoHoseiMenseki(1) - mh.TyokuKoyaMenseki(1)), ml.kfa)
                     End If
                 ElseIf mh.Kaidate = 2 Then
                     If iYukaKyokaiWakuChk(2) Or iYukaKyokaiWakuChk(3) Then
                         If bpn = 1 Then
-                            pstr = Format(mh.TyokuYukaMenseki(1) + mh.TyokuKoryoHoseiMenseki(1) - mh.TyokuKoyaMenseki(1) + mh.SumYukaMensekiSub(2) + mh.SumYukaMensekiSub(3), ms_Renamed.kfa)
+                            pstr = Format(mh.TyokuYukaMenseki(1) + mh.TyokuKoryoHoseiMenseki(1) - mh.TyokuKoyaMenseki(1) + mh.SumYukaMensekiSub(2) + mh.SumYukaMensekiSub(3), ml.kfa)
                         End If
                         If bpn = 2 Then
-                            pstr = Format(mh.TyokuYukaMenseki(2) + mh.TyokuKoryoHoseiMenseki(2) - mh.TyokuKoyaMenseki(2) + mh.SumYukaMensekiSub(3), ms_Renamed.kfa)
+                            pstr = Format(mh.TyokuYukaMenseki(2) + mh.TyokuKoryoHoseiMenseki(2) - mh.TyokuKoyaMenseki(2) + mh.SumYukaMensekiSub(3), ml.kfa)
                         End If
                     Else
                         If bpn = 1 Then
-                            pstr = Format(mh.TyokuYukaMenseki(1) + mh.TyokuKoryoHoseiMenseki(1) - mh.TyokuKoyaMenseki(1) + (mh.TyokuYukaMenseki(2) + mh.TyokuKoryoHoseiMenseki(2) - mh.TyokuKoryoMenseki(2)) + (mh.TyokuYukaMenseki(3) - mh.TyokuKoryoMenseki(3)), ms_Renamed.kfa)
+                            pstr = Format(mh.TyokuYukaMenseki(1) + mh.TyokuKoryoHoseiMenseki(1) - mh.TyokuKoyaMenseki(1) + (mh.TyokuYukaMenseki(2) + mh.TyokuKoryoHoseiMenseki(2) - mh.TyokuKoryoMenseki(2)) + (mh.TyokuYukaMenseki(3) - mh.TyokuKoryoMenseki(3)), ml.kfa)
                         End If
                         If bpn = 2 Then
-                            pstr = Format(mh.TyokuYukaMenseki(2) + mh.TyokuKoryoHoseiMenseki(2) - mh.TyokuKoyaMenseki(2) + (mh.TyokuYukaMenseki(3) + mh.TyokuKoryoHoseiMenseki(3) - mh.TyokuKoryoMenseki(3)), ms_Renamed.kfa)
+                            pstr = Format(mh.TyokuYukaMenseki(2) + mh.TyokuKoryoHoseiMenseki(2) - mh.TyokuKoyaMenseki(2) + (mh.TyokuYukaMenseki(3) + mh.TyokuKoryoHoseiMenseki(3) - mh.TyokuKoryoMenseki(3)), ml.kfa)
                         End If
                     End If
                 End If
             ElseIf mh.Kaidate = 1 Then
                 If iYukaKyokaiWakuChk(2) Or iYukaKyokaiWakuChk(3) Then
-                    pstr = Format(mh.SumYukaMensekiSub(2) + (mh.SumYukaMenseki(1) - mh.KoyauraSakujoMenseki(1)), ms_Renamed.kfa)
+                    pstr = Format(mh.SumYukaMensekiSub(2) + (mh.SumYukaMenseki(1) - mh.KoyauraSakujoMenseki(1)), ml.kfa)
                 Else
-                    pstr = Format(mh.TyokuYukaMenseki(2) + (mh.TyokuYukaMenseki(1) - mh.TyokuKoyaMenseki(1)), ms_Renamed.kfa)
+                    pstr = Format(mh.TyokuYukaMenseki(2) + (mh.TyokuYukaMenseki(1) - mh.TyokuKoyaMenseki(1)), ml.kfa)
                 End If
             ElseIf mh.Kaidate = 2 Then
                 If iYukaKyokaiWakuChk(2) Or iYukaKyokaiWakuChk(3) Then
                     If bpn = 1 Then
-                        pstr = Format(mh.TyokuYukaMenseki(1) + mh.TyokuKoryoHoseiMenseki(1) - mh.TyokuKoyaMenseki(1) + mh.SumYukaMensekiSub(2) + mh.SumYukaMensekiSub(3), ms_Renamed.kfa)
+                        pstr = Format(mh.TyokuYukaMenseki(1) + mh.TyokuKoryoHoseiMenseki(1) - mh.TyokuKoyaMenseki(1) + mh.SumYukaMensekiSub(2) + mh.SumYukaMensekiSub(3), ml.kfa)
                     End If
                     If bpn = 2 Then
-                        pstr = Format(mh.SumYukaMenseki(2) + mh.SumYukaMensekiDSub(2) - mh.KoyauraSakujoMenseki(2) + (mh.SumYukaMensekiSub(3) - mh.KoyauraSakujoMenseki(3)), ms_Renamed.kfa)
+                        pstr = Format(mh.SumYukaMenseki(2) + mh.SumYukaMensekiDSub(2) - mh.KoyauraSakujoMenseki(2) + (mh.SumYukaMensekiSub(3) - mh.KoyauraSakujoMenseki(3)), ml.kfa)
                     End If
                 Else
                     If bpn = 1 Then
-                        pstr = Format(mh.TyokuYukaMenseki(1) - mh.TyokuKoyaMenseki(1) + mh.TyokuYukaMenseki(2) + mh.TyokuYukaMenseki(3), ms_Renamed.kfa)
+                        pstr = Format(mh.TyokuYukaMenseki(1) - mh.TyokuKoyaMenseki(1) + mh.TyokuYukaMenseki(2) + mh.TyokuYukaMenseki(3), ml.kfa)
                     End If
                     If bpn = 2 Then
-                        pstr = Format((mh.TyokuYukaMenseki(2) + mh.TyokuKoryoMenseki(2) - mh.TyokuKoyaMenseki(2)) * mh.YukaJuryo(1) + (mh.TyokuYukaMenseki(3) - mh.TyokuKoyaMenseki(3)), ms_Renamed.kfa)
+                        pstr = Format((mh.TyokuYukaMenseki(2) + mh.TyokuKoryoMenseki(2) - mh.TyokuKoyaMenseki(2)) * mh.YukaJuryo(1) + (mh.TyokuYukaMenseki(3) - mh.TyokuKoyaMenseki(3)), ml.kfa)
                     End If
                 End If
             End If
@@ -2037,7 +2040,7 @@ L4:
             g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
 
             '短辺
-            pstr = ms_Renamed.Πρ
+            pstr = ml.Πρ
             ms = g.MeasureString(pstr, stFont, 1000, sf)
             cx = mh.PLeft + 108 - ms.Width
             cy = tenkyokuLimit - (ms.Height / 2)
@@ -2048,42 +2051,42 @@ L4:
                 ' YukaJuryo(0). For example, 120 * 1.2 + 80 * 1.0 = 224. Kaidate 2 adds level
                 ' 3 the same way.
                 If mh.Kaidate = 1 Then
-                    pstr = Format(mh.SumNX(bpn) * mh.YukaJuryo(1) + mh.SumNXSub(bpn + 1) * mh.YukaJuryo(0), ms_Renamed.lmt)
+                    pstr = Format(mh.SumNX(bpn) * mh.YukaJuryo(1) + mh.SumNXSub(bpn + 1) * mh.YukaJuryo(0), ml.lmt)
                 ElseIf mh.Kaidate = 2 Then
                     If mh.YukamensekiKoryoChk Then
                         If bpn = 1 Then
-                            pstr = Format(mh.SumNX(1) * mh.YukaJuryo(1) + mh.SumNXSub(2) * mh.YukaJuryo(0) + mh.SumNXSub(3) * mh.YukaJuryo(0), ms_Renamed.lmt)
+                            pstr = Format(mh.SumNX(1) * mh.YukaJuryo(1) + mh.SumNXSub(2) * mh.YukaJuryo(0) + mh.SumNXSub(3) * mh.YukaJuryo(0), ml.lmt)
                         End If
                         If bpn = 2 Then
-                            pstr = Format(mh.SumNX(2) * mh.YukaJuryo(1) + mh.SumNXSub(3) * mh.YukaJuryo(0), ms_Renamed.lmt)
+                            pstr = Format(mh.SumNX(2) * mh.YukaJuryo(1) + mh.SumNXSub(3) * mh.YukaJuryo(0), ml.lmt)
                         End If
                     Else
                         If bpn = 1 Then
-                            pstr = Format(mh.SumNX(1) * mh.YukaJuryo(1) + mh.SumNXSub(2) * mh.YukaJuryo(0) + mh.SumNXSub(3) * mh.YukaJuryo(0), ms_Renamed.lmt)
+                            pstr = Format(mh.SumNX(1) * mh.YukaJuryo(1) + mh.SumNXSub(2) * mh.YukaJuryo(0) + mh.SumNXSub(3) * mh.YukaJuryo(0), ml.lmt)
                         End If
                         If bpn = 2 Then
                             ' With the flag off, SumNXDSub(2) is added to level 2 before
                             ' weighting. For example, (300 + 40) * 1.2 + 80 * 1.0 = 488.
-                            pstr = Format((mh.SumNX(2) + mh.SumNXDSub(2)) * mh.YukaJuryo(1) + mh.SumNXSub(3) * mh.YukaJuryo(0), ms_Renamed.lmt)
+                            pstr = Format((mh.SumNX(2) + mh.SumNXDSub(2)) * mh.YukaJuryo(1) + mh.SumNXSub(3) * mh.YukaJuryo(0), ml.lmt)
                         End If
                     End If
                 End If
             ElseIf mh.Kaidate = 1 Then
-                pstr = Format(mh.SumNX(bpn) + mh.SumNXSub(bpn + 1), ms_Renamed.lmt)
+                pstr = Format(mh.SumNX(bpn) + mh.SumNXSub(bpn + 1), ml.lmt)
             ElseIf mh.Kaidate = 2 Then
                 If mh.YukamensekiKoryoChk Then
                     If bpn = 1 Then
-                        pstr = Format(mh.SumNX(1) + mh.SumNXSub(2) + mh.SumNXSub(3), ms_Renamed.lmt)
+                        pstr = Format(mh.SumNX(1) + mh.SumNXSub(2) + mh.SumNXSub(3), ml.lmt)
                     End If
                     If bpn = 2 Then
-                        pstr = Format(mh.SumNX(2) + mh.SumNXSub(3), ms_Renamed.lmt)
+                        pstr = Format(mh.SumNX(2) + mh.SumNXSub(3), ml.lmt)
                     End If
                 Else
                     If bpn = 1 Then
-                        pstr = Format(mh.SumNX(1) + mh.SumNXSub(2) + mh.SumNXSub(3), ms_Renamed.lmt)
+                        pstr = Format(mh.SumNX(1) + mh.SumNXSub(2) + mh.SumNXSub(3), ml.lmt)
                     End If
                     If bpn = 2 Then
-                        pstr = Format(mh.SumNX(2) + mh.SumNXDSub(2) + mh.SumNXSub(3), ms_Renamed.lmt)
+                        pstr = Format(mh.SumNX(2) + mh.SumNXDSub(2) + mh.SumNXSub(3), ml.lmt)
                     End If
                 End If
             End If
@@ -2094,7 +2097,7 @@ L4:
             g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
 
             '長辺
-            pstr = ms_Renamed.Πς
+            pstr = ml.Πς
             ms = g.MeasureString(pstr, stFont, 1000, sf)
             cx = mh.PLeft + 154 - ms.Width
             cy = tenkyokuLimit - (ms.Height / 2)
@@ -2102,40 +2105,40 @@ L4:
 
             If mh.OmomiChk Then
                 If mh.Kaidate = 1 Then
-                    pstr = Format(mh.SumNY(bpn) * mh.YukaJuryo(1) + mh.SumNYSub(bpn + 1) * mh.YukaJuryo(0), ms_Renamed.lmt)
+                    pstr = Format(mh.SumNY(bpn) * mh.YukaJuryo(1) + mh.SumNYSub(bpn + 1) * mh.YukaJuryo(0), ml.lmt)
                 ElseIf mh.Kaidate = 2 Then
                     If mh.YukamensekiKoryoChk Then
                         If bpn = 1 Then
-                            pstr = Format(mh.SumNY(1) * mh.YukaJuryo(1) + mh.SumNYSub(2) * mh.YukaJuryo(0) + mh.SumNYSub(3) * mh.YukaJuryo(0), ms_Renamed.lmt)
+                            pstr = Format(mh.SumNY(1) * mh.YukaJuryo(1) + mh.SumNYSub(2) * mh.YukaJuryo(0) + mh.SumNYSub(3) * mh.YukaJuryo(0), ml.lmt)
                         End If
                         If bpn = 2 Then
-                            pstr = Format(mh.SumNY(2) * mh.YukaJuryo(1) + mh.SumNYSub(3) * mh.YukaJuryo(0), ms_Renamed.lmt)
+                            pstr = Format(mh.SumNY(2) * mh.YukaJuryo(1) + mh.SumNYSub(3) * mh.YukaJuryo(0), ml.lmt)
                         End If
                     Else
                         If bpn = 1 Then
-                            pstr = Format(mh.SumNY(1) * mh.YukaJuryo(1) + mh.SumNYSub(2) * mh.YukaJuryo(0) + mh.SumNYSub(3) * mh.YukaJuryo(0), ms_Renamed.lmt)
+                            pstr = Format(mh.SumNY(1) * mh.YukaJuryo(1) + mh.SumNYSub(2) * mh.YukaJuryo(0) + mh.SumNYSub(3) * mh.YukaJuryo(0), ml.lmt)
                         End If
                         If bpn = 2 Then
-                            pstr = Format((mh.SumNY(2) + mh.SumNYDSub(2)) * mh.YukaJuryo(1) + mh.SumNYSub(3) * mh.YukaJuryo(0), ms_Renamed.lmt)
+                            pstr = Format((mh.SumNY(2) + mh.SumNYDSub(2)) * mh.YukaJuryo(1) + mh.SumNYSub(3) * mh.YukaJuryo(0), ml.lmt)
                         End If
                     End If
                 End If
             ElseIf mh.Kaidate = 1 Then
-                pstr = Format(mh.SumNY(bpn) + mh.SumNYSub(bpn + 1), ms_Renamed.lmt)
+                pstr = Format(mh.SumNY(bpn) + mh.SumNYSub(bpn + 1), ml.lmt)
             ElseIf mh.Kaidate = 2 Then
                 If mh.YukamensekiKoryoChk Then
                     If bpn = 1 Then
-                        pstr = Format(mh.SumNY(1) + mh.SumNYSub(2) + mh.SumNYSub(3), ms_Renamed.lmt)
+                        pstr = Format(mh.SumNY(1) + mh.SumNYSub(2) + mh.SumNYSub(3), ml.lmt)
                     End If
                     If bpn = 2 Then
-                        pstr = Format(mh.SumNY(2) + mh.SumNYSub(3), ms_Renamed.lmt)
+                        pstr = Format(mh.SumNY(2) + mh.SumNYSub(3), ml.lmt)
                     End If
                 Else
                     If bpn = 1 Then
-                        pstr = Format(mh.SumNY(1) + mh.SumNYSub(2) + mh.SumNYSub(3), ms_Renamed.lmt)
+                        pstr = Format(mh.SumNY(1) + mh.SumNYSub(2) + mh.SumNYSub(3), ml.lmt)
                     End If
                     If bpn = 2 Then
-                        pstr = Format(mh.SumNY(2) + mh.SumNYDSub(2) + mh.SumNYSub(3), ms_Renamed.lmt)
+                        pstr = Format(mh.SumNY(2) + mh.SumNYDSub(2) + mh.SumNYSub(3), ml.lmt)
                     End If
                 End If
             End If
@@ -2165,7 +2168,7 @@ L5:
             stSize = 7
             stFont = New Font(mh.InsatuFont, stSize, FontStyle.Regular)
             If bst Then
-                pstr = ms_Renamed.Πσ
+                pstr = ml.Πσ
             End If
             ms = g.MeasureString(pstr, stFont, 1000, sf)
             cx = mh.PLeft + 180 - ms.Width
@@ -2190,7 +2193,7 @@ L5:
             g.DrawLine(SPen, mh.PLeft, tenkyokuLimit, mh.PLeft + LW1, tenkyokuLimit)
             tenkyokuLimit = tenkyokuLimit + 3
 
-            pstr = ms_Renamed.Πτ
+            pstr = ml.Πτ
             ms = g.MeasureString(pstr, stFont, 1000, sf)
             ' Type and area are centred on x = 20 and 50, and the description starts at 65.
             ' The dividers at 40 and 60 separate the three columns.
@@ -2198,13 +2201,13 @@ L5:
             cy = tenkyokuLimit - (ms.Height / 2)
             g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
 
-            pstr = ms_Renamed.Πυ
+            pstr = ml.Πυ
             ms = g.MeasureString(pstr, stFont, 1000, sf)
             cx = mh.PLeft + 50 - (ms.Width / 2)
             cy = tenkyokuLimit - (ms.Height / 2)
             g.DrawString(pstr, stFont, Brushes.Black, cx, cy)
 
-            pstr = ms_Renamed.Πφ
+            pstr = ml.Πφ
             ms = g.MeasureString(pstr, stFont, 1000, sf)
             cx = mh.PLeft + 65
             cy = tenkyokuLimit - (ms.Height / 2)
@@ -2215,11 +2218,11 @@ L5:
             g.DrawLine(SPen, mh.PLeft, tenkyokuLimit, mh.PLeft + LW1, tenkyokuLimit)
             tenkyokuLimit = tenkyokuLimit + 3
             If mh.TaiyoPsentakuNo = 1 Then
-                pstr = ms_Renamed.qyi
+                pstr = ml.qyi
             ElseIf mh.TaiyoPsentakuNo = 2 Then
-                pstr = ms_Renamed.qyf
+                pstr = ml.qyf
             ElseIf mh.TaiyoPsentakuNo = 3 Then
-                pstr = ms_Renamed.qyc
+                pstr = ml.qyc
             End If
 
             ms = g.MeasureString(pstr, stFont, 1000, sf)
@@ -2237,7 +2240,7 @@ L5:
             ' The three description lines use 8-point type.
             stSize = 8
             stFont = New Font(mh.InsatuFont, stSize, FontStyle.Regular)
-            pstr = ms_Renamed.Πχ
+            pstr = ml.Πχ
             ms = g.MeasureString(pstr, stFont, 1000, sf)
             cx = mh.PLeft + 65
             cy = tenkyokuLimit - (ms.Height / 2)
@@ -2245,11 +2248,11 @@ L5:
 
             tenkyokuLimit = tenkyokuLimit + 3
             If mh.TaiyoPsentakuNo = 1 Then
-                pstr = ms_Renamed.Πψ
+                pstr = ml.Πψ
             ElseIf mh.TaiyoPsentakuNo = 2 Then
-                pstr = ms_Renamed.Πω
+                pstr = ml.Πω
             ElseIf mh.TaiyoPsentakuNo = 3 Then
-                pstr = ms_Renamed.Πϊ
+                pstr = ml.Πϊ
             End If
 
             ms = g.MeasureString(pstr, stFont, 1000, sf)
@@ -2259,11 +2262,11 @@ L5:
 
             tenkyokuLimit = tenkyokuLimit + 3
             If mh.TaiyoPsentakuNo = 1 Then
-                pstr = ms_Renamed.Πϋ
+                pstr = ml.Πϋ
             ElseIf mh.TaiyoPsentakuNo = 2 Then
-                pstr = ms_Renamed.Πό
+                pstr = ml.Πό
             ElseIf mh.TaiyoPsentakuNo = 3 Then
-                pstr = ms_Renamed.Πύ
+                pstr = ml.Πύ
             End If
 
             ms = g.MeasureString(pstr, stFont, 1000, sf)
@@ -2296,8 +2299,8 @@ Err1:
         ' The notice is 72-point bold grey text centred at x = 105 and y = PTop + 140. The x
         ' position does not include PLeft.
         stSize = 72
-        stFont = New Font(ms_Renamed.Ό, stSize, FontStyle.Bold)
-        pstr = ms_Renamed.nxn
+        stFont = New Font(ml.Ό, stSize, FontStyle.Bold)
+        pstr = ml.nxn
         ms = g.MeasureString(pstr, stFont, 5000, sf)
         cx = 105 - ms.Width / 2
         cy = mh.PTop + 140 - (ms.Height / 2)

@@ -1,5 +1,9 @@
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
+    Private i1 As String
+    Private bBunbu As Boolean
+    Private PBj As Integer
+    Private PBi As Integer
 
     ''' <summary>
     ''' Draws the wall-quantity summary for floor PBi and direction PBj (1 or 2) onto ｺｳ, starting
@@ -8,6 +12,9 @@ Partial Public Class insatu
     ''' may have been changed to 2, and PMEi sits just below the frame.
     ''' </summary>
     Private Sub 壁量集計ç(ByVal ｺｳ As Graphics)
+        Dim PMEi As Single
+        Dim PMEj As Single
+        Dim PMEk As Single
 
         Dim p0 As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
 

@@ -56,27 +56,27 @@ Partial Public Class insatu
         End If
 
         moji = ""
-        moji = VERSIONNAMEL() + Mid(VERSION, 5)
+        moji = ml.VERSIONNAMEL() + Mid(mh.VERSION, 5)
 
         If Val(QQversion) = 0 Then
-            TextString0 = VERSIONNAME() + moji + VERSIONSUB + VERSIONNAMER()
+            TextString0 = ml.VERSIONNAME() + moji + VERSIONSUB + ml.VERSIONNAMER()
         Else
-            TextString0 = QQversion & VERSIONNAMEL() & moji & VERSIONSUB & VERSIONNAMER()
+            TextString0 = QQversion & ml.VERSIONNAMEL() & moji & VERSIONSUB & ml.VERSIONNAMER()
         End If
 
         If KeisanHoho = 11 Then
             If 建物重量選択Chk = True Then
-                TextString0 &= VERSIONNAMEhigasi
+                TextString0 &= ml.VERSIONNAMEhigasi
             Else
-                TextString0 &= VERSIONNAMEhokudo
+                TextString0 &= ml.VERSIONNAMEhokudo
             End If
         ElseIf KeisanHoho = 12 Then
             If 建物重量選択3Chk = 1 Then
-                TextString0 &= VERSIONNAMEnishi
+                TextString0 &= ml.VERSIONNAMEnishi
             ElseIf 建物重量選択3Chk = 2 Then
-                TextString0 &= VERSIONNAMEhigasi
+                TextString0 &= ml.VERSIONNAMEhigasi
             ElseIf 建物重量選択3Chk = 3 Then
-                TextString0 &= VERSIONNAMEminami
+                TextString0 &= ml.VERSIONNAMEminami
             End If
         End If
 
@@ -105,7 +105,7 @@ Partial Public Class insatu
 
         If 物件名印刷 = 1 Then
             If Komoku(7) <> "" Then
-                TextString0 = VERSIONNAMEsiyou & Komoku(7)
+                TextString0 = ml.VERSIONNAMEsiyou & Komoku(7)
                 MojiX = Pleft
                 If 用紙サイズ = 1.4 Then
                     MojiY = PTop + 1
@@ -118,7 +118,7 @@ Partial Public Class insatu
             ' If the Komoku(7) line was skipped, this line moves up into its slot so there is no
             ' gap.
             If Komoku(4) <> "" Then
-                TextString0 = VERSIONNAMEkouji & Komoku(4)
+                TextString0 = ml.VERSIONNAMEkouji & Komoku(4)
                 If Komoku(7) <> "" Then
                     If 用紙サイズ = 1.4 Then
                         MojiY = PTop + 4
@@ -141,9 +141,9 @@ Partial Public Class insatu
 
         If 用紙サイズ = 1.4 Then
             FontSize = 72
-            MojiFont = New System.Drawing.Font(SyokaiFont, FontSize, FontStyle.Bold)
+            MojiFont = New System.Drawing.Font(ml.SyokaiFont, FontSize, FontStyle.Bold)
 
-            TextString1 = VERSIONNAMEtorikumi()
+            TextString1 = ml.VERSIONNAMEtorikumi()
             ' The 5000 layout width stops the 72 pt text from wrapping. It is centred on 410 \ 2 =
             ' 205 mm.
             ms = e.MeasureString(TextString1, MojiFont, 5000, fo)
@@ -172,9 +172,9 @@ Partial Public Class insatu
 
         Else
             FontSize = 72
-            MojiFont = New System.Drawing.Font(SyokaiFont, FontSize, FontStyle.Bold)
+            MojiFont = New System.Drawing.Font(ml.SyokaiFont, FontSize, FontStyle.Bold)
 
-            TextString1 = VERSIONNAMEhensyuu()
+            TextString1 = ml.VERSIONNAMEhensyuu()
             ' Same layout as the other branch, but centred on 210 \ 2 = 105 mm.
             ms = e.MeasureString(TextString1, MojiFont, 5000, fo)
             MojiX = (210 \ 2) - (ms.Width / 2)
@@ -209,32 +209,32 @@ Partial Public Class insatu
             ' KouzaiCNT runs on across pages. These branches only ever move it forward, to a
             ' Haichiban value larger than the current count.
             If 印刷済ページ = 31 And Check平面図.Checked = True And ((Haichiban(1) > 0)) And ((Haichiban(1) > KouzaiCNT)) Then
-                TextString0 = VERSIONNAMEheimen & Haichiban(1)
+                TextString0 = ml.VERSIONNAMEheimen & Haichiban(1)
                 KouzaiCNT = Haichiban(1)
             ElseIf 印刷済ページ = 32 And Check金物一覧表.Checked = True And Check平面図金物.Checked = True And (Haichiban(30) + 1 > 0) And (Haichiban(30) + 1 > KouzaiCNT) Then
                 ' + binds tighter than &, so the number printed is Haichiban(30) + 1 and no digit
                 ' is appended.
-                TextString0 = VERSIONNAMEheimen & Haichiban(30) + 1
+                TextString0 = ml.VERSIONNAMEheimen & Haichiban(30) + 1
                 KouzaiCNT = Haichiban(30) + 1
             ElseIf 印刷済ページ = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked = True And (Haichiban(30) + 1 > 0) And (Haichiban(30) + 1 > KouzaiCNT) Then
-                TextString0 = VERSIONNAMEheimen & Haichiban(30) + 1
+                TextString0 = ml.VERSIONNAMEheimen & Haichiban(30) + 1
                 KouzaiCNT = Haichiban(30) + 1
             ElseIf Check表紙.Checked = True Then
-                TextString0 = VERSIONNAMEheimen & KouzaiCNT
+                TextString0 = ml.VERSIONNAMEheimen & KouzaiCNT
             Else
                 ' A blank or non-numeric start field makes Val return 0, so the raw counter is
                 ' used. Otherwise the start number offsets it: counter 3 with start 10 prints 12.
                 If Fix(Val(Text印刷開始番号.Text)) <= 0 Then
-                    TextString0 = VERSIONNAMEheimen & KouzaiCNT
+                    TextString0 = ml.VERSIONNAMEheimen & KouzaiCNT
                 Else
-                    TextString0 = VERSIONNAMEheimen & KouzaiCNT + Fix(Val(Text印刷開始番号.Text)) - 1
+                    TextString0 = ml.VERSIONNAMEheimen & KouzaiCNT + Fix(Val(Text印刷開始番号.Text)) - 1
                 End If
             End If
             ' This happens after the number is built, so a jumped-to value prints first and the
             ' next page gets one more.
             KouzaiCNT += 1
             If Check頁印刷中央下.Checked = True Then
-                TextString0 = TextString0 + VERSIONNAMEtotal
+                TextString0 = TextString0 + ml.VERSIONNAMEtotal
                 ms = e.MeasureString(TextString0, MojiFont, 1000, fo)
                 ' The check here is for 1, not 1.4, so every other size takes the wide offsets.
                 ' The number is centred at Pleft + 90 mm, and its bottom edge sits at PTop + 275.

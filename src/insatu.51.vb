@@ -46,7 +46,7 @@ Partial Public Class insatu
                 Mrect.Y = 400
                 ' Each band starts 50 left of its end and adds 50 of margin past the other end.
                 ' For example, with ends 9100 and 0 the argument is 9100 - 50 - 50 = 9000.
-                Mrect.Width = Int(CompilerServices.NewLateBinding.LateGet(Nothing, GetType(Math), kc.MathMethodName(), New Object() {mh.XWidth1(0) - 50 - (mh.XWidth1(1) + 50)}, Nothing, Nothing, Nothing))
+                Mrect.Width = Int(CompilerServices.NewLateBinding.LateGet(Nothing, GetType(Math), ml.Ґ(), New Object() {mh.XWidth1(0) - 50 - (mh.XWidth1(1) + 50)}, Nothing, Nothing, Nothing))
                 Mrect.Height = 100
                 g.DrawRectangle(Npen, Mrect)
 
@@ -55,7 +55,7 @@ Partial Public Class insatu
                 If mh.Kaidate = 0 Then
                     Mrect.X = Int(mh.XWidth1(0) - 50)
                     Mrect.Y = 3000
-                    Mrect.Width = Int(CompilerServices.NewLateBinding.LateGet(Nothing, GetType(Math), kc.MathMethodName(), New Object() {mh.XWidth1(0) - 50 - (mh.XWidth1(1) + 50)}, Nothing, Nothing, Nothing))
+                    Mrect.Width = Int(CompilerServices.NewLateBinding.LateGet(Nothing, GetType(Math), ml.Ґ(), New Object() {mh.XWidth1(0) - 50 - (mh.XWidth1(1) + 50)}, Nothing, Nothing, Nothing))
                     Mrect.Height = 300
                     g.DrawRectangle(Npen, Mrect)
 
@@ -66,32 +66,32 @@ Partial Public Class insatu
                     If mh.XWidth1(0) < mh.XWidth2(0) + mh.SakuzuGosa And mh.XWidth1(1) > mh.XWidth2(1) - mh.SakuzuGosa Then
                         Mrect.X = Int(mh.XWidth1(0) - 50)
                         Mrect.Y = 3000
-                        Mrect.Width = Int(CompilerServices.NewLateBinding.LateGet(Nothing, GetType(Math), kc.MathMethodName(), New Object() {mh.XWidth1(0) - 50 - (mh.XWidth1(1) + 50)}, Nothing, Nothing, Nothing))
+                        Mrect.Width = Int(CompilerServices.NewLateBinding.LateGet(Nothing, GetType(Math), ml.Ґ(), New Object() {mh.XWidth1(0) - 50 - (mh.XWidth1(1) + 50)}, Nothing, Nothing, Nothing))
                         Mrect.Height = 300
                         g.DrawRectangle(Npen, Mrect)
                     ElseIf mh.XWidth2(0) < mh.XWidth1(0) + mh.SakuzuGosa And mh.XWidth1(1) > mh.XWidth2(1) - mh.SakuzuGosa Then
                         Mrect.X = Int(mh.XWidth2(0) - 50)
                         Mrect.Y = 3000
-                        Mrect.Width = Int(CompilerServices.NewLateBinding.LateGet(Nothing, GetType(Math), kc.MathMethodName(), New Object() {mh.XWidth2(0) - 50 - (mh.XWidth1(1) + 50)}, Nothing, Nothing, Nothing))
+                        Mrect.Width = Int(CompilerServices.NewLateBinding.LateGet(Nothing, GetType(Math), ml.Ґ(), New Object() {mh.XWidth2(0) - 50 - (mh.XWidth1(1) + 50)}, Nothing, Nothing, Nothing))
                         Mrect.Height = 300
                         g.DrawRectangle(Npen, Mrect)
                     ElseIf mh.XWidth1(0) < mh.XWidth2(0) + mh.SakuzuGosa And mh.XWidth2(1) > mh.XWidth1(1) - mh.SakuzuGosa Then
                         Mrect.X = Int(mh.XWidth1(0) - 50)
                         Mrect.Y = 3000
-                        Mrect.Width = Int(CompilerServices.NewLateBinding.LateGet(Nothing, GetType(Math), kc.MathMethodName(), New Object() {mh.XWidth1(0) - 50 - (mh.XWidth2(1) + 50)}, Nothing, Nothing, Nothing))
+                        Mrect.Width = Int(CompilerServices.NewLateBinding.LateGet(Nothing, GetType(Math), ml.Ґ(), New Object() {mh.XWidth1(0) - 50 - (mh.XWidth2(1) + 50)}, Nothing, Nothing, Nothing))
                         Mrect.Height = 300
                         g.DrawRectangle(Npen, Mrect)
                     ElseIf mh.XWidth2(0) < mh.XWidth1(0) + mh.SakuzuGosa And mh.XWidth2(1) > mh.XWidth1(1) - mh.SakuzuGosa Then
                         Mrect.X = Int(mh.XWidth2(0) - 50)
                         Mrect.Y = 3000
-                        Mrect.Width = Int(CompilerServices.NewLateBinding.LateGet(Nothing, GetType(Math), kc.MathMethodName(), New Object() {mh.XWidth2(0) - 50 - (mh.XWidth2(1) + 50)}, Nothing, Nothing, Nothing))
+                        Mrect.Width = Int(CompilerServices.NewLateBinding.LateGet(Nothing, GetType(Math), ml.Ґ(), New Object() {mh.XWidth2(0) - 50 - (mh.XWidth2(1) + 50)}, Nothing, Nothing, Nothing))
                         Mrect.Height = 300
                         g.DrawRectangle(Npen, Mrect)
                     End If
                 Else
                     Mrect.X = Int(mh.XWidth1(0) - 50)
                     Mrect.Y = 3000
-                    Mrect.Width = Int(CompilerServices.NewLateBinding.LateGet(Nothing, GetType(Math), kc.MathMethodName(), New Object() {mh.XWidth1(0) - 50 - (mh.XWidth1(1) + 50)}, Nothing, Nothing, Nothing))
+                    Mrect.Width = Int(CompilerServices.NewLateBinding.LateGet(Nothing, GetType(Math), ml.Ґ(), New Object() {mh.XWidth1(0) - 50 - (mh.XWidth1(1) + 50)}, Nothing, Nothing, Nothing))
                     Mrect.Height = 300
                     g.DrawRectangle(Npen, Mrect)
                 End If
@@ -106,14 +106,14 @@ Partial Public Class insatu
             If mh.YWidth1(0) <> mh.YWidth1(1) Then
                 Mrect.X = Int(mh.YWidth1(0) - 50)
                 Mrect.Y = 400
-                Mrect.Width = Int(CompilerServices.NewLateBinding.LateGet(Nothing, GetType(Math), kc.MathMethodName(), New Object() {mh.YWidth1(0) - 50 - (mh.YWidth1(1) + 50)}, Nothing, Nothing, Nothing))
+                Mrect.Width = Int(CompilerServices.NewLateBinding.LateGet(Nothing, GetType(Math), ml.Ґ(), New Object() {mh.YWidth1(0) - 50 - (mh.YWidth1(1) + 50)}, Nothing, Nothing, Nothing))
                 Mrect.Height = 100
                 g.DrawRectangle(Npen, Mrect)
 
                 If mh.Kaidate = 0 Then
                     Mrect.X = Int(mh.YWidth1(0) - 50)
                     Mrect.Y = 3000
-                    Mrect.Width = Int(CompilerServices.NewLateBinding.LateGet(Nothing, GetType(Math), kc.MathMethodName(), New Object() {mh.YWidth1(0) - 50 - (mh.YWidth1(1) + 50)}, Nothing, Nothing, Nothing))
+                    Mrect.Width = Int(CompilerServices.NewLateBinding.LateGet(Nothing, GetType(Math), ml.Ґ(), New Object() {mh.YWidth1(0) - 50 - (mh.YWidth1(1) + 50)}, Nothing, Nothing, Nothing))
                     Mrect.Height = 300
                     g.DrawRectangle(Npen, Mrect)
 
@@ -121,32 +121,32 @@ Partial Public Class insatu
                     If mh.YWidth1(0) < mh.YWidth2(0) + mh.SakuzuGosa And mh.YWidth1(1) > mh.YWidth2(1) - mh.SakuzuGosa Then
                         Mrect.X = Int(mh.YWidth1(0) - 50)
                         Mrect.Y = 3000
-                        Mrect.Width = Int(CompilerServices.NewLateBinding.LateGet(Nothing, GetType(Math), kc.MathMethodName(), New Object() {mh.YWidth1(0) - 50 - (mh.YWidth1(1) + 50)}, Nothing, Nothing, Nothing))
+                        Mrect.Width = Int(CompilerServices.NewLateBinding.LateGet(Nothing, GetType(Math), ml.Ґ(), New Object() {mh.YWidth1(0) - 50 - (mh.YWidth1(1) + 50)}, Nothing, Nothing, Nothing))
                         Mrect.Height = 300
                         g.DrawRectangle(Npen, Mrect)
                     ElseIf mh.YWidth2(0) < mh.YWidth1(0) + mh.SakuzuGosa And mh.YWidth1(1) > mh.YWidth2(1) - mh.SakuzuGosa Then
                         Mrect.X = Int(mh.YWidth2(0) - 50)
                         Mrect.Y = 3000
-                        Mrect.Width = Int(CompilerServices.NewLateBinding.LateGet(Nothing, GetType(Math), kc.MathMethodName(), New Object() {mh.YWidth2(0) - 50 - (mh.YWidth1(1) + 50)}, Nothing, Nothing, Nothing))
+                        Mrect.Width = Int(CompilerServices.NewLateBinding.LateGet(Nothing, GetType(Math), ml.Ґ(), New Object() {mh.YWidth2(0) - 50 - (mh.YWidth1(1) + 50)}, Nothing, Nothing, Nothing))
                         Mrect.Height = 300
                         g.DrawRectangle(Npen, Mrect)
                     ElseIf mh.YWidth1(0) < mh.YWidth2(0) + mh.SakuzuGosa And mh.YWidth2(1) > mh.YWidth1(1) - mh.SakuzuGosa Then
                         Mrect.X = Int(mh.YWidth1(0) - 50)
                         Mrect.Y = 3000
-                        Mrect.Width = Int(CompilerServices.NewLateBinding.LateGet(Nothing, GetType(Math), kc.MathMethodName(), New Object() {mh.YWidth1(0) - 50 - (mh.YWidth2(1) + 50)}, Nothing, Nothing, Nothing))
+                        Mrect.Width = Int(CompilerServices.NewLateBinding.LateGet(Nothing, GetType(Math), ml.Ґ(), New Object() {mh.YWidth1(0) - 50 - (mh.YWidth2(1) + 50)}, Nothing, Nothing, Nothing))
                         Mrect.Height = 300
                         g.DrawRectangle(Npen, Mrect)
                     ElseIf mh.YWidth2(0) < mh.YWidth1(0) + mh.SakuzuGosa And mh.YWidth2(1) > mh.YWidth1(1) - mh.SakuzuGosa Then
                         Mrect.X = Int(mh.YWidth2(0) - 50)
                         Mrect.Y = 3000
-                        Mrect.Width = Int(CompilerServices.NewLateBinding.LateGet(Nothing, GetType(Math), kc.MathMethodName(), New Object() {mh.YWidth2(0) - 50 - (mh.YWidth2(1) + 50)}, Nothing, Nothing, Nothing))
+                        Mrect.Width = Int(CompilerServices.NewLateBinding.LateGet(Nothing, GetType(Math), ml.Ґ(), New Object() {mh.YWidth2(0) - 50 - (mh.YWidth2(1) + 50)}, Nothing, Nothing, Nothing))
                         Mrect.Height = 300
                         g.DrawRectangle(Npen, Mrect)
                     End If
                 Else
                     Mrect.X = Int(mh.YWidth1(0) - 50)
                     Mrect.Y = 3000
-                    Mrect.Width = Int(CompilerServices.NewLateBinding.LateGet(Nothing, GetType(Math), kc.MathMethodName(), New Object() {mh.YWidth1(0) - 50 - (mh.YWidth1(1) + 50)}, Nothing, Nothing, Nothing))
+                    Mrect.Width = Int(CompilerServices.NewLateBinding.LateGet(Nothing, GetType(Math), ml.Ґ(), New Object() {mh.YWidth1(0) - 50 - (mh.YWidth1(1) + 50)}, Nothing, Nothing, Nothing))
                     Mrect.Height = 300
                     g.DrawRectangle(Npen, Mrect)
                 End If
@@ -165,7 +165,7 @@ Partial Public Class insatu
             If mh.XWidth2(0) <> mh.XWidth2(1) Then
                 Mrect.X = Int(mh.XWidth2(0) - 50)
                 Mrect.Y = 6000
-                Mrect.Width = Int(CompilerServices.NewLateBinding.LateGet(Nothing, GetType(Math), kc.MathMethodName(), New Object() {mh.XWidth2(0) - 50 - (mh.XWidth2(1) + 50)}, Nothing, Nothing, Nothing))
+                Mrect.Width = Int(CompilerServices.NewLateBinding.LateGet(Nothing, GetType(Math), ml.Ґ(), New Object() {mh.XWidth2(0) - 50 - (mh.XWidth2(1) + 50)}, Nothing, Nothing, Nothing))
                 Mrect.Height = 300
                 g.DrawRectangle(Npen, Mrect)
             End If
@@ -179,7 +179,7 @@ Partial Public Class insatu
             If mh.YWidth2(0) <> mh.YWidth2(1) Then
                 Mrect.X = Int(mh.YWidth2(0) - 50)
                 Mrect.Y = 6000
-                Mrect.Width = Int(CompilerServices.NewLateBinding.LateGet(Nothing, GetType(Math), kc.MathMethodName(), New Object() {mh.YWidth2(0) - 50 - (mh.YWidth2(1) + 50)}, Nothing, Nothing, Nothing))
+                Mrect.Width = Int(CompilerServices.NewLateBinding.LateGet(Nothing, GetType(Math), ml.Ґ(), New Object() {mh.YWidth2(0) - 50 - (mh.YWidth2(1) + 50)}, Nothing, Nothing, Nothing))
                 Mrect.Height = 300
                 g.DrawRectangle(Npen, Mrect)
             End If
@@ -188,10 +188,10 @@ Partial Public Class insatu
         ' Labels are measured and drawn at size 1000 in page units, not at the size 9 used above.
         Msize = 1000
 
-        If mh.InsatuFont = kc.明朝() Then
-            Myfnt = New Font(kc.kty(), Msize, FontStyle.Regular)
+        If mh.InsatuFont = ml.明朝() Then
+            Myfnt = New Font(ml.kty(), Msize, FontStyle.Regular)
         Else
-            Myfnt = New Font(kc.nri(), Msize, FontStyle.Regular)
+            Myfnt = New Font(ml.nri(), Msize, FontStyle.Regular)
         End If
 
         ' Flips Y so labels are drawn upright. It must stay paired with the flip after the label
@@ -215,16 +215,16 @@ Partial Public Class insatu
 
                     If maincad.任意軸名ToolStripMenuItem.Checked = True Then
                         ' A custom name equal to kc.kfb prints as an empty label.
-                        If mh.SinData(i, 18) = kc.kfb Then
+                        If mh.SinData(i, 18) = ml.kfb Then
                             btv = ""
                         Else
                             btv = mh.SinData(i, 18)
                         End If
                     ElseIf maincad.デフォルトToolStripMenuItem.Checked = True Then
-                        btv = kc.kjh & mh.SinData(i, 9)
+                        btv = ml.kjh & mh.SinData(i, 9)
                     Else
                         If mh.XJikumei = 0 Then
-                            btv = kc.kjh & mh.SinData(i, 9)
+                            btv = ml.kjh & mh.SinData(i, 9)
                         ElseIf mh.XJikumei = 3 Then
                             btv = mh.SinData(i, 9)
                         Else
@@ -258,16 +258,16 @@ Partial Public Class insatu
                     End If
 
                     If maincad.任意軸名ToolStripMenuItem.Checked = True Then
-                        If mh.SinData(i, 18) = kc.kfb Then
+                        If mh.SinData(i, 18) = ml.kfb Then
                             btv = ""
                         Else
                             btv = mh.SinData(i, 18)
                         End If
                     ElseIf maincad.デフォルトToolStripMenuItem.Checked = True Then
-                        btv = kc.kji & mh.SinData(i, 9)
+                        btv = ml.kji & mh.SinData(i, 9)
                     Else
                         If mh.YJikumei = 0 Then
-                            btv = kc.kji & mh.SinData(i, 9)
+                            btv = ml.kji & mh.SinData(i, 9)
                         ElseIf mh.YJikumei = 3 Then
                             btv = mh.SinData(i, 9)
                         Else

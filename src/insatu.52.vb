@@ -44,28 +44,28 @@ Partial Public Class insatu
         End If
         Dim sz As SizeF
         Dim verStr As String = ""
-        verStr = Λҹ() & Mid(VERSION, 5)
+        verStr = ml.Λҹ() & Mid(mh.VERSION, 5)
         ' A zero or non-numeric value drops the building-name prefix.
         If Val(建物名ChkV) = 0 Then
-            Kname2 = nsp() & verStr & VERSIONSUB & mfo()
+            Kname2 = ml.nsp() & verStr & VERSIONSUB & ml.mfo()
         Else
-            Kname2 = 建物名ChkV & ΛҺ() & verStr & VERSIONSUB & mfo()
+            Kname2 = 建物名ChkV & ml.ΛҺ() & verStr & VERSIONSUB & ml.mfo()
         End If
         ' Only methods 11 and 12 get a weight suffix. Method 12 with a value outside 1–3 gets
         ' none.
         If KeisanHoho = 11 Then
             If 建物重量選択Chk Then
-                Kname2 &= Λһ()
+                Kname2 &= ml.Λһ()
             Else
-                Kname2 &= ΛӘ()
+                Kname2 &= ml.ΛӘ()
             End If
         ElseIf KeisanHoho = 12 Then
             If 建物重量選択3Chk = 1 Then
-                Kname2 &= Λә()
+                Kname2 &= ml.Λә()
             ElseIf 建物重量選択3Chk = 2 Then
-                Kname2 &= ΛӨ()
+                Kname2 &= ml.ΛӨ()
             ElseIf 建物重量選択3Chk = 3 Then
-                Kname2 &= Λө()
+                Kname2 &= ml.Λө()
             End If
         End If
         fsize = 8
@@ -89,7 +89,7 @@ Partial Public Class insatu
         g.DrawString(Kname2, fnt, Brushes.Black, x, y)
         If Check荷重伏図金物ConV = 1 Then
             If Komoku(7) <> "" Then
-                Kname2 = sne() & Komoku(7)
+                Kname2 = ml.sne() & Komoku(7)
                 x = CSng(PLeft)
                 If Check平面図荷重金物ConV = 1.4 Then
                     y = CSng(PTop + 1)
@@ -101,7 +101,7 @@ Partial Public Class insatu
             ' This line takes the second row only when the Komoku(7) line was printed. Otherwise
             ' it moves up into the first row.
             If Komoku(4) <> "" Then
-                Kname2 = snf() & Komoku(4)
+                Kname2 = ml.snf() & Komoku(4)
                 If Komoku(7) <> "" Then
                     If Check平面図荷重金物ConV = 1.4 Then
                         y = CSng(PTop + 4)
@@ -121,8 +121,8 @@ Partial Public Class insatu
         ' centred on x = 205 here or x = 105 below, using its measured size.
         If Check平面図荷重金物ConV = 1.4 Then
             fsize = 72
-            fnt = New Font(Ό(), fsize, FontStyle.Bold)
-            Fudanme1 = sng()
+            fnt = New Font(ml.Ό(), fsize, FontStyle.Bold)
+            Fudanme1 = ml.sng()
             sz = g.MeasureString(Fudanme1, fnt, 5000, sf)
             x = 205 - sz.Width / 2
             y = CSng(PTop + 40 - sz.Height / 2)
@@ -142,8 +142,8 @@ Partial Public Class insatu
             g.DrawString(Fudanme1, fnt, Brushes.Gray, x, y)
         Else
             fsize = 72
-            fnt = New Font(Ό(), fsize, FontStyle.Bold)
-            Fudanme1 = nsq()
+            fnt = New Font(ml.Ό(), fsize, FontStyle.Bold)
+            Fudanme1 = ml.nsq()
             sz = g.MeasureString(Fudanme1, fnt, 5000, sf)
             x = 105 - sz.Width / 2
             y = CSng(PTop + 40 - sz.Height / 2)
@@ -168,24 +168,24 @@ Partial Public Class insatu
             ' Section start numbers replace Pcount only when larger, so numbering never moves
             ' backwards.
             If Po = 31 And Check平面図.Checked And 金物ConV(1) > 0 And 金物ConV(1) > Pcount Then
-                Kname2 = nsy() & 金物ConV(1)
+                Kname2 = ml.nsy() & 金物ConV(1)
                 Pcount = CInt(金物ConV(1))
             ElseIf Po = 32 And Check金物一覧表.Checked And Check平面図金物.Checked And 金物ConV(30) + 1 > 0 And 金物ConV(30) + 1 > Pcount Then
-                Kname2 = nsy() & 金物ConV(30) + 1
+                Kname2 = ml.nsy() & 金物ConV(30) + 1
                 Pcount = CInt(金物ConV(30) + 1)
             ElseIf Po = 32 And Not Check金物一覧表.Checked And Check平面図金物.Checked And 金物ConV(30) + 1 > 0 And 金物ConV(30) + 1 > Pcount Then
-                Kname2 = nsy() & 金物ConV(30) + 1
+                Kname2 = ml.nsy() & 金物ConV(30) + 1
                 Pcount = CInt(金物ConV(30) + 1)
             ElseIf Check表紙.Checked Then
-                Kname2 = nsy() & Pcount
+                Kname2 = ml.nsy() & Pcount
             ElseIf Fix(Val(Text印刷開始番号.Text)) <= 0 Then
-                Kname2 = nsy() & Pcount
+                Kname2 = ml.nsy() & Pcount
             Else
-                Kname2 = nsy() & (Pcount + Fix(Val(Text印刷開始番号.Text)) - 1)
+                Kname2 = ml.nsy() & (Pcount + Fix(Val(Text印刷開始番号.Text)) - 1)
             End If
             Pcount += 1
             If Check頁印刷中央下.Checked Then
-                Kname2 &= nsz()
+                Kname2 &= ml.nsz()
                 sz = g.MeasureString(Kname2, fnt, 1000, sf)
                 ' This test is against 1, so every other setting, including 1.4, uses the wider
                 ' positions.

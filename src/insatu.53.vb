@@ -56,33 +56,33 @@ Partial Public Class insatu
 
         Dim V_タイトル As String = ""
 
-        V_タイトル = Common_Renamed.GetKanakosa & Mid(VERSION, 5)
+        V_タイトル = ml.Λҹ & Mid(mh.VERSION, 5)
 
         ' A page number that evaluates to 0 leaves out the page prefix.
         If Val(ページ番号) = 0 Then
-            _ActivatedMae = Common_Renamed.GetZenkaku & V_タイトル & VERSIONSUB & Common_Renamed.Get設計者名()
+            _ActivatedMae = ml.nsp & V_タイトル & VERSIONSUB & ml.mfo()
         Else
-            _ActivatedMae = ページ番号 & Common_Renamed.GetPage & V_タイトル & VERSIONSUB & Common_Renamed.Get設計者名()
+            _ActivatedMae = ページ番号 & ml.ΛҺ & V_タイトル & VERSIONSUB & ml.mfo()
         End If
         ' Only method 11 or 12 adds the building-weight text. Under 12, a choice outside 1 to 3
         ' adds nothing.
         If KeisanHoho = 11 Then
 
             If 建物重量選択Chk = True Then
-                _ActivatedMae = _ActivatedMae & Common_Renamed.全画面_7_10
+                _ActivatedMae = _ActivatedMae & ml.Λһ
             Else
-                _ActivatedMae = _ActivatedMae & Common_Renamed.全画面_7_11
+                _ActivatedMae = _ActivatedMae & ml.ΛӘ
             End If
 
 
         ElseIf KeisanHoho = 12 Then
 
             If 建物重量選択3Chk = 1 Then
-                _ActivatedMae = _ActivatedMae & Common_Renamed.建物重量選択_1
+                _ActivatedMae = _ActivatedMae & ml.Λә
             ElseIf 建物重量選択3Chk = 2 Then
-                _ActivatedMae = _ActivatedMae & Common_Renamed.建物重量選択_2
+                _ActivatedMae = _ActivatedMae & ml.ΛӨ
             ElseIf 建物重量選択3Chk = 3 Then
-                _ActivatedMae = _ActivatedMae & Common_Renamed.建物重量選択_3
+                _ActivatedMae = _ActivatedMae & ml.Λө
             End If
 
         End If
@@ -114,7 +114,7 @@ Partial Public Class insatu
         If 印刷ページ種類 = 1 Then
 
             If Komoku(7) <> "" Then
-                _ActivatedMae = Common_Renamed.負担下限面積計算書 & Komoku(7)
+                _ActivatedMae = ml.sne & Komoku(7)
                 x = PLeft
                 If ページ分離Chk = 1.4 Then
                     y = PTop + 1
@@ -126,7 +126,7 @@ Partial Public Class insatu
             If Komoku(4) <> "" Then
 
 
-                _ActivatedMae = Common_Renamed.図面名称 & Komoku(4)
+                _ActivatedMae = ml.snf & Komoku(4)
                 ' When the calculation-sheet line is empty, the drawing name moves up into its
                 ' slot.
                 If Komoku(7) <> "" Then
@@ -155,9 +155,9 @@ Partial Public Class insatu
         ' centred at x = 205 for a separation of 1.4, otherwise at x = 105.
         If ページ分離Chk = 1.4 Then
             Vj8 = 72
-            V_fontタイトル = New Font(Common_Renamed.GetGothicMB, Vj8, FontStyle.Bold)
+            V_fontタイトル = New Font(ml.Ό, Vj8, FontStyle.Bold)
 
-            透かし文字 = Common_Renamed.外部へ割り付け
+            透かし文字 = ml.sng
             ' The 5000 mm layout width keeps the 72 pt title on one line for measuring.
             Dim stmsz As SizeF = gh.MeasureString(透かし文字, V_fontタイトル, 5000, sf)
             x = 205 - stmsz.Width / 2
@@ -183,9 +183,9 @@ Partial Public Class insatu
 
         Else
             Vj8 = 72
-            V_fontタイトル = New Font(Common_Renamed.GetGothicMB, Vj8, FontStyle.Bold)
+            V_fontタイトル = New Font(ml.Ό, Vj8, FontStyle.Bold)
 
-            透かし文字 = Common_Renamed.外部真壁割り付け
+            透かし文字 = ml.nsq
             Dim stmsz As SizeF = gh.MeasureString(透かし文字, V_fontタイトル, 5000, sf)
             x = 105 - stmsz.Width / 2
             y = PTop + 40 - stmsz.Height / 2
@@ -216,26 +216,26 @@ Partial Public Class insatu
             ' Pages 31 and 32 jump the counter forward to the stored split number, but only when
             ' that number is ahead of it.
             If 印刷ページ = 31 And Check平面図.Checked = True And 印刷水平分割配列(1) > 0 And 印刷水平分割配列(1) > 次頁印刷番号 Then
-                _ActivatedMae = Common_Renamed.GetRnZumen & 印刷水平分割配列(1)
+                _ActivatedMae = ml.nsy & 印刷水平分割配列(1)
                 次頁印刷番号 = 印刷水平分割配列(1)
 
             ElseIf 印刷ページ = 32 And Check金物一覧表.Checked = True And Check平面図金物.Checked = True And 印刷水平分割配列(30) + 1 > 0 And 印刷水平分割配列(30) + 1 > 次頁印刷番号 Then
-                _ActivatedMae = Common_Renamed.GetRnZumen & (印刷水平分割配列(30) + 1)
+                _ActivatedMae = ml.nsy & (印刷水平分割配列(30) + 1)
                 次頁印刷番号 = 印刷水平分割配列(30) + 1
             ElseIf 印刷ページ = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked = True And 印刷水平分割配列(30) + 1 > 0 And 印刷水平分割配列(30) + 1 > 次頁印刷番号 Then
-                _ActivatedMae = Common_Renamed.GetRnZumen & (印刷水平分割配列(30) + 1)
+                _ActivatedMae = ml.nsy & (印刷水平分割配列(30) + 1)
                 次頁印刷番号 = 印刷水平分割配列(30) + 1
             ElseIf Check表紙.Checked = True Then
-                _ActivatedMae = Common_Renamed.GetRnZumen & 次頁印刷番号
+                _ActivatedMae = ml.nsy & 次頁印刷番号
             ElseIf Fix(Val(Text印刷開始番号.Text)) <= 0 Then
-                _ActivatedMae = Common_Renamed.GetRnZumen & (次頁印刷番号)
+                _ActivatedMae = ml.nsy & (次頁印刷番号)
             Else
-                _ActivatedMae = Common_Renamed.GetRnZumen & (次頁印刷番号 + Fix(Val(Text印刷開始番号.Text)) - 1)
+                _ActivatedMae = ml.nsy & (次頁印刷番号 + Fix(Val(Text印刷開始番号.Text)) - 1)
             End If
             次頁印刷番号 += 1
 
             If Check頁印刷中央下.Checked = True Then
-                _ActivatedMae = _ActivatedMae & Common_Renamed.GetPagePrintLo
+                _ActivatedMae = _ActivatedMae & ml.nsz
 
                 Dim stmsz As SizeF = gh.MeasureString(_ActivatedMae, V_fontj8, 1000, sf)
                 ' The page-number position tests separation = 1, while the header and watermark

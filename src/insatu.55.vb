@@ -18,7 +18,7 @@ Partial Public Class insatu
         ' If 内容付加 still holds the watermark text that 印刷書式2 sets for a scale other than 1.4,
         ' closing only clears it. Otherwise the form closes, AP終了Chk is set and the whole
         ' application exits.
-        If InStr(内容付加, タイトル01.nsq()) > 0 Then
+        If InStr(内容付加, ml.nsq()) > 0 Then
             内容付加 = ""
         Else
             Me.Close()
@@ -87,11 +87,11 @@ Partial Public Class insatu
 
         Dim タイトル As String = ""
 
-        タイトル = タイトル01.Λҹ & Mid(ma.mh.VERSION, 5)
+        タイトル = ml.Λҹ & Mid(ma.mh.VERSION, 5)
         If Val(印刷画面種類) = 0 Then
-            内容 = タイトル01.nsp & タイトル & ma.mh.VERSIONSUB & タイトル01.mfo
+            内容 = ml.nsp & タイトル & ma.mh.VERSIONSUB & ml.mfo
         Else
-            内容 = 印刷画面種類 & タイトル01.ΛҺ & タイトル & ma.mh.VERSIONSUB & タイトル01.mfo
+            内容 = 印刷画面種類 & ml.ΛҺ & タイトル & ma.mh.VERSIONSUB & ml.mfo
         End If
 
 
@@ -99,17 +99,17 @@ Partial Public Class insatu
         ' outside 1 to 3 adds nothing.
         If ma.mh.KeisanHoho = 11 Then
             If ma.mh.建物重量選択Chk = True Then
-                内容 &= タイトル01.Λһ()
+                内容 &= ml.Λһ()
             Else
-                内容 &= タイトル01.ΛӘ()
+                内容 &= ml.ΛӘ()
             End If
         ElseIf ma.mh.KeisanHoho = 12 Then
             If ma.mh.建物重量選択3Chk = 1 Then
-                内容 &= タイトル01.Λә()
+                内容 &= ml.Λә()
             ElseIf ma.mh.建物重量選択3Chk = 2 Then
-                内容 &= タイトル01.ΛӨ()
+                内容 &= ml.ΛӨ()
             ElseIf ma.mh.建物重量選択3Chk = 3 Then
-                内容 &= タイトル01.Λө()
+                内容 &= ml.Λө()
             End If
         End If
 
@@ -142,7 +142,7 @@ Partial Public Class insatu
 
         If 印刷付加 = 1 Then
             If ma.mh.Komoku(7) <> "" Then  '######1.4.3.0 コメント欄追加
-                内容 = タイトル01.sne() & ma.mh.Komoku(7)
+                内容 = ml.sne() & ma.mh.Komoku(7)
 
                 x = ma.mh.PLeft
                 If 印刷倍率 = 1.4 Then
@@ -159,7 +159,7 @@ Partial Public Class insatu
             ' Item 4 takes the row below the comment when item 7 is present, or the comment's row
             ' when it is not.
             If ma.mh.Komoku(4) <> "" Then
-                内容 = タイトル01.snf() & ma.mh.Komoku(4)
+                内容 = ml.snf() & ma.mh.Komoku(4)
                 If ma.mh.Komoku(7) <> "" Then
                     If 印刷倍率 = 1.4 Then
                         y = ma.mh.PTop + 4
@@ -187,8 +187,8 @@ Partial Public Class insatu
         ' centred vertically on its row.
         If 印刷倍率 = 1.4 Then
             fontHeight = 72
-            Font = New Font(タイトル01.Ό, fontHeight, FontStyle.Bold)
-            内容付加 = タイトル01.sng
+            Font = New Font(ml.Ό, fontHeight, FontStyle.Bold)
+            内容付加 = ml.sng
 
             s = e.MeasureString(内容付加, Font, 5000, sf)
 
@@ -219,8 +219,8 @@ Partial Public Class insatu
             e.DrawString(内容付加, Font, Brushes.Gray, x, y)
         Else
             fontHeight = 72
-            Font = New Font(タイトル01.Ό, fontHeight, FontStyle.Bold)
-            内容付加 = タイトル01.nsq()
+            Font = New Font(ml.Ό, fontHeight, FontStyle.Bold)
+            内容付加 = ml.nsq()
 
             s = e.MeasureString(内容付加, Font, 5000, sf)
 
@@ -259,24 +259,24 @@ Partial Public Class insatu
             ' item count when that count is larger. A start number above 0 offsets it unless the
             ' cover is printed. For example, counter 3 with start 10 prints 12.
             If 印刷頁 = 31 And Check平面図.Checked And 印刷項目(1) > 0 And 印刷項目(1) > 印刷終了 Then
-                内容 = タイトル01.nsy & 印刷項目(1)
+                内容 = ml.nsy & 印刷項目(1)
                 印刷終了 = 印刷項目(1)
             ElseIf 印刷頁 = 32 And Check金物一覧表.Checked And Check平面図金物.Checked And 印刷項目(30) + 1 > 0 And 印刷項目(30) + 1 > 印刷終了 Then
-                内容 = タイトル01.nsy & 印刷項目(30) + 1
+                内容 = ml.nsy & 印刷項目(30) + 1
                 印刷終了 = 印刷項目(30) + 1
             ElseIf 印刷頁 = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked And 印刷項目(30) + 1 > 0 And 印刷項目(30) + 1 > 印刷終了 Then
-                内容 = タイトル01.nsy & 印刷項目(30) + 1
+                内容 = ml.nsy & 印刷項目(30) + 1
                 印刷終了 = 印刷項目(30) + 1
             ElseIf Check表紙.Checked Then
-                内容 = タイトル01.nsy & 印刷終了
+                内容 = ml.nsy & 印刷終了
             ElseIf Fix(Val(Text印刷開始番号.Text)) <= 0 Then
-                内容 = タイトル01.nsy & 印刷終了
+                内容 = ml.nsy & 印刷終了
             Else
-                内容 = タイトル01.nsy & 印刷終了 + Fix(Val(Text印刷開始番号.Text)) - 1
+                内容 = ml.nsy & 印刷終了 + Fix(Val(Text印刷開始番号.Text)) - 1
             End If
             印刷終了 += 1
             If Check頁印刷中央下.Checked Then
-                内容 &= タイトル01.nsz()
+                内容 &= ml.nsz()
 
 
                 ' 字列のサイズを測る

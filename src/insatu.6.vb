@@ -4,8 +4,12 @@ Imports System.Runtime.InteropServices.Marshal
 
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
+    Private textstr As String
+    Private kuti As Single
 
     Private Sub A(ByVal aa As System.Drawing.Graphics)
+        Dim ck As Single
+        Dim ibc As Single
         Dim sc As Integer
         Dim mc As Object
         Dim dc As Object
@@ -74,7 +78,7 @@ Partial Public Class insatu
                 End If
                 textstr = mh.CadData(i, 10)
                 ' These lines are skipped before counting, so they use none of the 30 slots.
-                If textstr = kqp() And Val(mh.CadData(i, 15)) > 0 Then Continue For
+                If textstr = ml.kqp() And Val(mh.CadData(i, 15)) > 0 Then Continue For
                 mh.KabeSiyoCount = mh.KabeSiyoCount + 1
                 ' The count is raised before the check, so it is set back to 30. Later loops run
                 ' only over rows 1..30, and every distinct combination after the 30th is dropped.
@@ -116,7 +120,7 @@ Partial Public Class insatu
 
         fsize = 12
         font1 = New Font(mh.InsatuFont, fsize, FontStyle.Regular)
-        textstr = lot()
+        textstr = ml.lot()
         ' The large layout width keeps the title on one line, and (180 − width) / 2 centers it in
         ' the 180-wide table.
         strsize = aa.MeasureString(textstr, font1, 3000, sf)
@@ -135,14 +139,14 @@ Partial Public Class insatu
         aa.DrawLine(pen1, mh.PLeft, ck, mh.PLeft + 180, ck)
         pen1.Width = 0.1
         ck = ck + 3
-        textstr = kmz()
+        textstr = ml.kmz()
         strsize = aa.MeasureString(textstr, font1, 5000, sf)
         ' Header cells are centered on column midpoints: 0–35 → 17.5, 35–110 → 72.5, 110–145 →
         ' 127.5, 145–180 → 162.5. pY = ck − height / 2 makes ck the text's center line.
         PX = mh.PLeft + 17.5 - strsize.Width / 2
         pY = ck - strsize.Height / 2
         aa.DrawString(textstr, font1, System.Drawing.Brushes.Black, PX, pY)
-        textstr = lii()
+        textstr = ml.lii()
         strsize = aa.MeasureString(textstr, font1, 5000, sf)
         PX = mh.PLeft + 72.5 - strsize.Width / 2
         pY = ck - strsize.Height / 2
@@ -150,13 +154,13 @@ Partial Public Class insatu
         ' This header and the divider at 110 appear only with Radio軸組工法 checked, so the two checks
         ' must stay in step.
         If My.Forms.maincad.Radio軸組工法.Checked = True Then
-            textstr = lou()
+            textstr = ml.lou()
             strsize = aa.MeasureString(textstr, font1, 5000, sf)
             PX = mh.PLeft + 127.5 - strsize.Width / 2
             pY = ck - strsize.Height / 2
             aa.DrawString(textstr, font1, System.Drawing.Brushes.Black, PX, pY)
         End If
-        textstr = lov()
+        textstr = ml.lov()
         strsize = aa.MeasureString(textstr, font1, 5000, sf)
         PX = mh.PLeft + 162.5 - strsize.Width / 2
         pY = ck - strsize.Height / 2
@@ -234,7 +238,7 @@ Partial Public Class insatu
             font1 = New Font(mh.InsatuFont, fsize, FontStyle.Regular)
 
 
-            textstr = Format(mh.KabeSiyoDB(fuku, 0), kfa())
+            textstr = Format(mh.KabeSiyoDB(fuku, 0), ml.kfa())
             strsize = aa.MeasureString(textstr, font1, 5000, sf)
             PX = mh.PLeft + 17.5 - strsize.Width / 2
             pY = ck - strsize.Height / 2
@@ -244,9 +248,9 @@ Partial Public Class insatu
 
             ' Floor marks are joined in the order 1, 2, 3. An entry with no mark prints an empty
             ' string.
-            If mh.KabeSiyoDBichi(fuku, 0) = 1 Then textstr = low()
-            If mh.KabeSiyoDBichi(fuku, 1) = 1 Then textstr = textstr + lox()
-            If mh.KabeSiyoDBichi(fuku, 2) = 1 Then textstr = textstr + loy()
+            If mh.KabeSiyoDBichi(fuku, 0) = 1 Then textstr = ml.low()
+            If mh.KabeSiyoDBichi(fuku, 1) = 1 Then textstr = textstr + ml.lox()
+            If mh.KabeSiyoDBichi(fuku, 2) = 1 Then textstr = textstr + ml.loy()
 
             strsize = aa.MeasureString(textstr, font1, 5000, sf)
             ' Left-aligned at 158, which is 13 inside the last column that starts at 145.
@@ -267,7 +271,7 @@ Partial Public Class insatu
                 ' When no second-column text exists, the ratio itself fills the third column of
                 ' the first line.
                 If mh.KabeSiyoList(0, 1) = "" And mh.KabeSiyoList(1, 1) = "" And mh.KabeSiyoList(2, 1) = "" Then
-                    textstr = Format(mh.KabeSiyoDB(fuku, 0), kfa())
+                    textstr = Format(mh.KabeSiyoDB(fuku, 0), ml.kfa())
                 Else
                     textstr = mh.KabeSiyoList(0, 1)
                 End If
@@ -389,7 +393,7 @@ Partial Public Class insatu
 
         fsize = 12
         font1 = New Font(mh.InsatuFont, fsize, FontStyle.Regular)
-        textstr = loz()
+        textstr = ml.loz()
         strsize = aa.MeasureString(textstr, font1, 3000, sf)
         PX = mh.PLeft + (180 - strsize.Width) / 2
         pY = ck + 9
@@ -405,29 +409,29 @@ Partial Public Class insatu
         aa.DrawLine(pen1, mh.PLeft, ck, mh.PLeft + 180, ck)
         pen1.Width = 0.1
         ck = ck + 3
-        textstr = oae()
+        textstr = ml.oae()
         strsize = aa.MeasureString(textstr, font1, 5000, sf)
         ' Columns span 0–15, 15–40, 40–140, 140–160 and 160–180. Their headers center on 7.5,
         ' 27.5, 90, 150 and 170.
         PX = mh.PLeft + 7.5 - strsize.Width / 2
         pY = ck - strsize.Height / 2
         aa.DrawString(textstr, font1, System.Drawing.Brushes.Black, PX, pY)
-        textstr = kmz()
+        textstr = ml.kmz()
         strsize = aa.MeasureString(textstr, font1, 5000, sf)
         PX = mh.PLeft + 27.5 - strsize.Width / 2
         pY = ck - strsize.Height / 2
         aa.DrawString(textstr, font1, System.Drawing.Brushes.Black, PX, pY)
-        textstr = lii()
+        textstr = ml.lii()
         strsize = aa.MeasureString(textstr, font1, 5000, sf)
         PX = mh.PLeft + 90 - strsize.Width / 2
         pY = ck - strsize.Height / 2
         aa.DrawString(textstr, font1, System.Drawing.Brushes.Black, PX, pY)
-        textstr = lou()
+        textstr = ml.lou()
         strsize = aa.MeasureString(textstr, font1, 5000, sf)
         PX = mh.PLeft + 150 - strsize.Width / 2
         pY = ck - strsize.Height / 2
         aa.DrawString(textstr, font1, System.Drawing.Brushes.Black, PX, pY)
-        textstr = lov()
+        textstr = ml.lov()
         strsize = aa.MeasureString(textstr, font1, 5000, sf)
         PX = mh.PLeft + 170 - strsize.Width / 2
         pY = ck - strsize.Height / 2
@@ -440,34 +444,34 @@ Partial Public Class insatu
             aa.DrawLine(pen1, mh.PLeft, ck, mh.PLeft + 180, ck)
             ck = ck + 3
             If i = 0 Then
-                textstr = lpb()
+                textstr = ml.lpb()
             End If
             If i = 1 Then
-                textstr = lpc()
+                textstr = ml.lpc()
             End If
             If i = 2 Then
-                textstr = lpd()
+                textstr = ml.lpd()
             End If
             If i = 3 Then
-                textstr = lpe()
+                textstr = ml.lpe()
             End If
             If i = 4 Then
-                textstr = lpf()
+                textstr = ml.lpf()
             End If
             If i = 5 Then
-                textstr = lpg()
+                textstr = ml.lpg()
             End If
             If i = 6 Then
-                textstr = lph()
+                textstr = ml.lph()
             End If
             If i = 7 Then
-                textstr = lpi()
+                textstr = ml.lpi()
             End If
             If i = 8 Then
-                textstr = lpj()
+                textstr = ml.lpj()
             End If
             If i = 9 Then
-                textstr = lpk()
+                textstr = ml.lpk()
             End If
 
             strsize = aa.MeasureString(textstr, font1, 5000, sf)
@@ -496,13 +500,13 @@ Partial Public Class insatu
                 Next
                 textstr = ""
                 If ytb(0) = 1 Then
-                    textstr = low()
+                    textstr = ml.low()
                 End If
                 If ytb(1) = 1 Then
-                    textstr = textstr + lox()
+                    textstr = textstr + ml.lox()
                 End If
                 If ytb(2) = 1 Then
-                    textstr = textstr + loy()
+                    textstr = textstr + ml.loy()
                 End If
                 strsize = aa.MeasureString(textstr, font1, 5000, sf)
                 PX = mh.PLeft + 165.5
@@ -516,7 +520,7 @@ Partial Public Class insatu
                 ' Column 8 is shown when it exceeds 5 and column 9 is 0. Column 13 is shown when
                 ' column 9 is 1 and column 6 is below it. Otherwise only column 6 appears.
                 If mh.TokusyuKabeNkeisanChk = True And Val(mh.KabeYoso(i, 8)) > 5 And mh.Nchi50upChk = True And Val(mh.KabeYoso(i, 9)) = 0 Then
-                    textstr = Format(Val(mh.KabeYoso(i, 6)), kfa())
+                    textstr = Format(Val(mh.KabeYoso(i, 6)), ml.kfa())
                     strsize = aa.MeasureString(textstr, font1, 5000, sf)
                     PX = mh.PLeft + 27.5 - strsize.Width / 2
                     pY = ck - strsize.Height / 2
@@ -528,9 +532,9 @@ Partial Public Class insatu
                     ' Πм/Πн. Radio軸組工法 picks the variant in each pair.
                     If mh.TokusyuKabeHkeisanChk = True And mh.TokusyuKabeJkeisanChk = True And Check偏心率.Checked = True And Check壁率比.Checked = True And (mh.Bairiitu50upChk(0) Or mh.Bairiitu50upChk(1) Or mh.Bairiitu50upChk(2)) And (mh.Jusoku50upChk(0) Or mh.Jusoku50upChk(1) Or mh.Jusoku50upChk(2)) Then
                         If My.Forms.maincad.Radio軸組工法.Checked = True Then
-                            textstr = Πи()
+                            textstr = ml.Πи()
                         Else
-                            textstr = Πй()
+                            textstr = ml.Πй()
                         End If
                         strsize = aa.MeasureString(textstr, font1, 5000, sf)
                         PX = mh.PLeft + 27.5 - strsize.Width / 2
@@ -538,9 +542,9 @@ Partial Public Class insatu
                         aa.DrawString(textstr, font1, System.Drawing.Brushes.Black, PX, pY)
                     ElseIf mh.TokusyuKabeHkeisanChk = True And Check偏心率.Checked = True And (mh.Bairiitu50upChk(0) Or mh.Bairiitu50upChk(1) Or mh.Bairiitu50upChk(2)) Then
                         If My.Forms.maincad.Radio軸組工法.Checked = True Then
-                            textstr = Πк()
+                            textstr = ml.Πк()
                         Else
-                            textstr = Πл()
+                            textstr = ml.Πл()
                         End If
                         strsize = aa.MeasureString(textstr, font1, 5000, sf)
                         PX = mh.PLeft + 27.5 - strsize.Width / 2
@@ -548,9 +552,9 @@ Partial Public Class insatu
                         aa.DrawString(textstr, font1, System.Drawing.Brushes.Black, PX, pY)
                     ElseIf mh.TokusyuKabeJkeisanChk = True And Check壁率比.Checked = True And (mh.Jusoku50upChk(0) Or mh.Jusoku50upChk(1) Or mh.Jusoku50upChk(2)) Then
                         If My.Forms.maincad.Radio軸組工法.Checked = True Then
-                            textstr = Πм()
+                            textstr = ml.Πм()
                         Else
-                            textstr = Πн()
+                            textstr = ml.Πн()
                         End If
                         strsize = aa.MeasureString(textstr, font1, 5000, sf)
                         PX = mh.PLeft + 27.5 - strsize.Width / 2
@@ -560,7 +564,7 @@ Partial Public Class insatu
                         ' With neither condition met, oil() prints only when Radio軸組工法 is checked.
                         ' Otherwise the note line stays blank.
                         If My.Forms.maincad.Radio軸組工法.Checked = True Then
-                            textstr = oil()
+                            textstr = ml.oil()
                             strsize = aa.MeasureString(textstr, font1, 5000, sf)
                             PX = mh.PLeft + 27.5 - strsize.Width / 2
                             pY = ck + 3 - strsize.Height / 2
@@ -571,13 +575,13 @@ Partial Public Class insatu
                     ' following rows reuses font1.
                     fsize = 8
                     font1 = New Font(mh.InsatuFont, fsize, FontStyle.Regular)
-                    textstr = Format(Val(mh.KabeYoso(i, 8)), kfa())
+                    textstr = Format(Val(mh.KabeYoso(i, 8)), ml.kfa())
                     strsize = aa.MeasureString(textstr, font1, 5000, sf)
                     PX = mh.PLeft + 27.5 - strsize.Width / 2
                     pY = ck + 6 - strsize.Height / 2
                     aa.DrawString(textstr, font1, System.Drawing.Brushes.Black, PX, pY)
                 ElseIf Val(mh.KabeYoso(i, 9)) = 1 And Val(mh.KabeYoso(i, 6)) < Val(mh.KabeYoso(i, 13)) And mh.Nchi50upChk = True Then
-                    textstr = Format(mh.KabeYoso(i, 6), kfa())
+                    textstr = Format(mh.KabeYoso(i, 6), ml.kfa())
                     strsize = aa.MeasureString(textstr, font1, 5000, sf)
                     PX = mh.PLeft + 27.5 - strsize.Width / 2
                     pY = ck - strsize.Height / 2
@@ -586,9 +590,9 @@ Partial Public Class insatu
                     font1 = New Font(mh.InsatuFont, fsize, FontStyle.Regular)
                     If mh.TokusyuKabeHkeisanChk = True And mh.TokusyuKabeJkeisanChk = True And Check偏心率.Checked = True And Check壁率比.Checked = True And (mh.Bairiitu50upChk(0) Or mh.Bairiitu50upChk(1) Or mh.Bairiitu50upChk(2)) And (mh.Jusoku50upChk(0) Or mh.Jusoku50upChk(1) Or mh.Jusoku50upChk(2)) Then
                         If My.Forms.maincad.Radio軸組工法.Checked = True Then
-                            textstr = Πи()
+                            textstr = ml.Πи()
                         Else
-                            textstr = Πй()
+                            textstr = ml.Πй()
                         End If
                         strsize = aa.MeasureString(textstr, font1, 5000, sf)
                         PX = mh.PLeft + 27.5 - strsize.Width / 2
@@ -596,9 +600,9 @@ Partial Public Class insatu
                         aa.DrawString(textstr, font1, System.Drawing.Brushes.Black, PX, pY)
                     ElseIf mh.TokusyuKabeHkeisanChk = True And Check偏心率.Checked = True And (mh.Bairiitu50upChk(0) Or mh.Bairiitu50upChk(1) Or mh.Bairiitu50upChk(2)) Then
                         If My.Forms.maincad.Radio軸組工法.Checked = True Then
-                            textstr = Πк()
+                            textstr = ml.Πк()
                         Else
-                            textstr = Πл()
+                            textstr = ml.Πл()
                         End If
                         strsize = aa.MeasureString(textstr, font1, 5000, sf)
                         PX = mh.PLeft + 27.5 - strsize.Width / 2
@@ -606,9 +610,9 @@ Partial Public Class insatu
                         aa.DrawString(textstr, font1, System.Drawing.Brushes.Black, PX, pY)
                     ElseIf mh.TokusyuKabeJkeisanChk = True And Check壁率比.Checked = True And (mh.Jusoku50upChk(0) Or mh.Jusoku50upChk(1) Or mh.Jusoku50upChk(2)) Then
                         If My.Forms.maincad.Radio軸組工法.Checked = True Then
-                            textstr = Πм()
+                            textstr = ml.Πм()
                         Else
-                            textstr = Πн()
+                            textstr = ml.Πн()
                         End If
                         strsize = aa.MeasureString(textstr, font1, 5000, sf)
                         PX = mh.PLeft + 27.5 - strsize.Width / 2
@@ -616,7 +620,7 @@ Partial Public Class insatu
                         aa.DrawString(textstr, font1, System.Drawing.Brushes.Black, PX, pY)
                     Else
                         If My.Forms.maincad.Radio軸組工法.Checked = True Then
-                            textstr = oil()
+                            textstr = ml.oil()
                             strsize = aa.MeasureString(textstr, font1, 5000, sf)
                             PX = mh.PLeft + 27.5 - strsize.Width / 2
                             pY = ck + 3 - strsize.Height / 2
@@ -625,13 +629,13 @@ Partial Public Class insatu
                     End If
                     fsize = 8
                     font1 = New Font(mh.InsatuFont, fsize, FontStyle.Regular)
-                    textstr = Format(Val(mh.KabeYoso(i, 13)), kfa())
+                    textstr = Format(Val(mh.KabeYoso(i, 13)), ml.kfa())
                     strsize = aa.MeasureString(textstr, font1, 5000, sf)
                     PX = mh.PLeft + 27.5 - strsize.Width / 2
                     pY = ck + 6 - strsize.Height / 2
                     aa.DrawString(textstr, font1, System.Drawing.Brushes.Black, PX, pY)
                 Else
-                    textstr = Format(Val(mh.KabeYoso(i, 6)), kfa())
+                    textstr = Format(Val(mh.KabeYoso(i, 6)), ml.kfa())
                     strsize = aa.MeasureString(textstr, font1, 5000, sf)
                     PX = mh.PLeft + 27.5 - strsize.Width / 2
                     pY = ck - strsize.Height / 2
@@ -650,12 +654,12 @@ Partial Public Class insatu
             End If
 
             If Val(mh.KabeYoso(i, 3)) > 0 Then
-                textstr = Format(Val(mh.KabeYoso(i, 3)), kfa())
+                textstr = Format(Val(mh.KabeYoso(i, 3)), ml.kfa())
                 ' With column 9 = 1 and a positive column 10, the value is followed by oim(),
                 ' column 10 and lpw(). The second and third lines use columns 11 and 12 the same
                 ' way.
                 If Val(mh.KabeYoso(i, 9)) = 1 And Val(mh.KabeYoso(i, 10)) > 0 Then
-                    textstr = textstr + oim() + Format(Val(mh.KabeYoso(i, 10)), kfa()) + lpw()
+                    textstr = textstr + ml.oim() + Format(Val(mh.KabeYoso(i, 10)), ml.kfa()) + ml.lpw()
                 End If
                 strsize = aa.MeasureString(textstr, font1, 5000, sf)
                 PX = mh.PLeft + 150 - strsize.Width / 2
@@ -673,9 +677,9 @@ Partial Public Class insatu
             End If
 
             If Val(mh.KabeYoso(i, 4)) > 0 Then
-                textstr = Format(Val(mh.KabeYoso(i, 4)), kfa())
+                textstr = Format(Val(mh.KabeYoso(i, 4)), ml.kfa())
                 If Val(mh.KabeYoso(i, 9)) = 1 And Val(mh.KabeYoso(i, 11)) > 0 Then
-                    textstr = textstr + oim() + Format(Val(mh.KabeYoso(i, 11)), kfa()) + lpw()
+                    textstr = textstr + ml.oim() + Format(Val(mh.KabeYoso(i, 11)), ml.kfa()) + ml.lpw()
                 End If
                 strsize = aa.MeasureString(textstr, font1, 5000, sf)
                 PX = mh.PLeft + 150 - strsize.Width / 2
@@ -693,9 +697,9 @@ Partial Public Class insatu
             End If
 
             If Val(mh.KabeYoso(i, 5)) > 0 Then
-                textstr = Format(mh.KabeYoso(i, 5), kfa())
+                textstr = Format(mh.KabeYoso(i, 5), ml.kfa())
                 If Val(mh.KabeYoso(i, 9)) = 1 And Val(mh.KabeYoso(i, 12)) > 0 Then
-                    textstr = textstr + oim() + Format(Val(mh.KabeYoso(i, 12)), kfa()) + lpw()
+                    textstr = textstr + ml.oim() + Format(Val(mh.KabeYoso(i, 12)), ml.kfa()) + ml.lpw()
                 End If
                 strsize = aa.MeasureString(textstr, font1, 5000, sf)
                 PX = mh.PLeft + 150 - strsize.Width / 2
@@ -720,7 +724,7 @@ Partial Public Class insatu
         ' kuti 1, 2 or 3 selects which Bairiitu50upChk flag allows the closing note.
         If (kuti = 1 And mh.TokusyuKabeHkeisanChk = True And mh.Bairiitu50upChk(0) = True) OrElse (kuti = 2 And mh.TokusyuKabeHkeisanChk = True And mh.Bairiitu50upChk(1) = True) OrElse (kuti = 3 And mh.TokusyuKabeHkeisanChk = True And mh.Bairiitu50upChk(2) = True) Then
             ck = ck + 3
-            textstr = Πо()
+            textstr = ml.Πо()
             strsize = aa.MeasureString(textstr, font1, 3000, sf)
             ' Right-aligned to the table edge at PLeft + 180.
             PX = mh.PLeft + 180 - strsize.Width
@@ -733,8 +737,8 @@ Partial Public Class insatu
 
 1800:   '    エラー
         fsize = 72
-        font1 = New Font(Ό(), fsize, FontStyle.Bold)
-        textstr = nxn()
+        font1 = New Font(ml.Ό(), fsize, FontStyle.Bold)
+        textstr = ml.nxn()
         strsize = aa.MeasureString(textstr, font1, 5000, sf)
         ' Centered at x = 105 without PLeft, and 140 below PTop.
         PX = 105 - strsize.Width / 2

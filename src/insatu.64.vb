@@ -44,27 +44,27 @@ Partial Public Class insatu
         If Check頁印刷中央下.Checked = True Then PLeft = PLeft - 4
         Dim szq As SizeF
         Dim miniver As String
-        miniver = バージョン見出し() & Mid(VERSION, 5)
+        miniver = ml.Λҹ() & Mid(mh.VERSION, 5)
         ' Val returns 0 for an empty or non-numeric name, so such names get the generic title.
         If Val(面名) = 0 Then
-            Y軸 = 表題見出し() & miniver & VERSIONSUB & 表題末尾()
+            Y軸 = ml.nsp() & miniver & VERSIONSUB & ml.mfo()
         Else
-            Y軸 = 面名 & 面名区切り() & miniver & VERSIONSUB & 表題末尾()
+            Y軸 = 面名 & ml.ΛҺ() & miniver & VERSIONSUB & ml.mfo()
         End If
         ' Other methods, or a weight choice outside 1 to 3, add no suffix.
         If KeisanHoho = 11 Then '従来のフォーマット
             If 建物重量選択Chk = True Then
-                Y軸 &= 計算例２１表記()
+                Y軸 &= ml.Λһ()
             Else
-                Y軸 &= 計算例２表記()
+                Y軸 &= ml.ΛӘ()
             End If
         ElseIf KeisanHoho = 12 Then
             If 建物重量選択3Chk = 1 Then
-                Y軸 &= 計算例２２表記()
+                Y軸 &= ml.Λә()
             ElseIf 建物重量選択3Chk = 2 Then
-                Y軸 &= 計算例２３表記()
+                Y軸 &= ml.ΛӨ()
             ElseIf 建物重量選択3Chk = 3 Then
-                Y軸 &= 計算例２４表記()
+                Y軸 &= ml.Λө()
             End If
         End If
         mojifontsize = 8
@@ -88,7 +88,7 @@ Partial Public Class insatu
         g0.DrawString(Y軸, mojifont, System.Drawing.Brushes.Black, mojiX, mojiY)
         If 頁表示 = 1 Then
             If Komoku(7) <> "" Then
-                Y軸 = 項目７見出し() & Komoku(7)
+                Y軸 = ml.項目7見出し() & Komoku(7)
                 mojiX = PLeft
                 If 区分 = 1.4 Then
                     mojiY = PTop + 1
@@ -98,7 +98,7 @@ Partial Public Class insatu
                 g0.DrawString(Y軸, mojifont, System.Drawing.Brushes.Black, mojiX, mojiY)
             End If
             If Komoku(4) <> "" Then
-                Y軸 = 項目４見出し() & Komoku(4)
+                Y軸 = ml.項目4見出し() & Komoku(4)
                 ' Item 4 drops one line when item 7 was printed; otherwise it takes item 7's slot.
                 If Komoku(7) <> "" Then
                     If 区分 = 1.4 Then
@@ -117,8 +117,8 @@ Partial Public Class insatu
         End If
         If 区分 = 1.4 Then
             mojifontsize = 72
-            mojifont = New System.Drawing.Font(透かしフォント名(), mojifontsize, System.Drawing.FontStyle.Bold)
-            透かし文字 = 透かし文字横()
+            mojifont = New System.Drawing.Font(ml.Ό(), mojifontsize, System.Drawing.FontStyle.Bold)
+            透かし文字 = ml.sng()
             ' The 5000 mm layout width keeps the 72 pt text on one line. Each copy is centred on
             ' x=205, at 50 mm steps from PTop+40 to PTop+240.
             szq = g0.MeasureString(透かし文字, mojifont, 5000, mojiFormat)
@@ -140,8 +140,8 @@ Partial Public Class insatu
             g0.DrawString(透かし文字, mojifont, System.Drawing.Brushes.Gray, mojiX, mojiY)
         Else
             mojifontsize = 72
-            mojifont = New System.Drawing.Font(透かしフォント名(), mojifontsize, System.Drawing.FontStyle.Bold)
-            透かし文字 = 透かし文字縦()
+            mojifont = New System.Drawing.Font(ml.Ό(), mojifontsize, System.Drawing.FontStyle.Bold)
+            透かし文字 = ml.nsq()
             ' Centred on x=105 instead, with the same five 50 mm steps.
             szq = g0.MeasureString(透かし文字, mojifont, 5000, mojiFormat)
             mojiX = 105 - szq.Width / 2
@@ -167,29 +167,29 @@ Partial Public Class insatu
             ' This branch only moves the counter forward: it jumps to the stored page only when
             ' that page is later than the current one.
             If 印刷開始ページ = 31 And Check平面図.Checked And 配列(1) > 0 And 配列(1) > ページＮｏ Then
-                Y軸 = 頁見出し() & 配列(1)
+                Y軸 = ml.nsy() & 配列(1)
                 ページＮｏ = 配列(1)
             ElseIf 印刷開始ページ = 32 And Check金物一覧表.Checked And Check平面図金物.Checked And 配列(30) + 1 > 0 And 配列(30) + 1 > ページＮｏ Then
                 ' + binds tighter than &, so the number is added before the text is joined.
-                Y軸 = 頁見出し() & 配列(30) + 1 '開始番号
+                Y軸 = ml.nsy() & 配列(30) + 1 '開始番号
                 ページＮｏ = 配列(30) + 1
             ElseIf 印刷開始ページ = 32 And Not Check金物一覧表.Checked And Check平面図金物.Checked And 配列(30) + 1 > 0 And 配列(30) + 1 > ページＮｏ Then
-                Y軸 = 頁見出し() & 配列(30) + 1 '開始番号
+                Y軸 = ml.nsy() & 配列(30) + 1 '開始番号
                 ページＮｏ = 配列(30) + 1
             ElseIf Check表紙.Checked = True Then
-                Y軸 = 頁見出し() & ページＮｏ '開始番号
+                Y軸 = ml.nsy() & ページＮｏ '開始番号
             Else
                 ' A blank, non-numeric or non-positive start number prints the raw counter.
                 If Fix(Val(Text印刷開始番号.Text)) <= 0 Then
-                    Y軸 = 頁見出し() & ページＮｏ '開始番号
+                    Y軸 = ml.nsy() & ページＮｏ '開始番号
                 Else
                     ' Example: counter 3 with start number 10 prints 12.
-                    Y軸 = 頁見出し() & ページＮｏ + Fix(Val(Text印刷開始番号.Text)) - 1
+                    Y軸 = ml.nsy() & ページＮｏ + Fix(Val(Text印刷開始番号.Text)) - 1
                 End If
             End If
             ページＮｏ = ページＮｏ + 1
             If Check頁印刷中央下.Checked Then
-                Y軸 &= 頁末尾() '印刷頁の表記
+                Y軸 &= ml.nsz() '印刷頁の表記
                 szq = g0.MeasureString(Y軸, mojifont, 1000, mojiFormat)
                 If 区分 = 1 Then
                     mojiX = PLeft + 90 - szq.Width / 2

@@ -86,7 +86,7 @@ RowFound:
                 If Val(KenkokuSetugo2(i + 1, 15)) = 0 Then
                     jun8 = KenkokuSetugo2(i + 1, 15)
                 End If
-                If SetugoKekka1(0, j + 2) = KenkokuSetugo1(i + 1, 1) And jun7 = lnv() Then
+                If SetugoKekka1(0, j + 2) = KenkokuSetugo1(i + 1, 1) And jun7 = ml.lnv() Then
                     'no.14=0.kaihuku kabe nara
                     If Val(KenkokuSetugo1(i + 1, 23)) = 0 Then
                         'zure suu < zure suuyouryou
@@ -103,7 +103,7 @@ RowFound:
                             ' from the result table. A positive required value that is not reached
                             ' gives the label with the mao() mark.
                             If Val(SetugoKekka1(Row, j + 2)) < Val(NchiNyuroku1(Row - 1, j + 1)) And Val(NchiNyuroku1(Row - 1, j + 1)) > 0 Then
-                                Hyo3Kekka1(Row, j + 2) = mao() & KanaNyuroku1(Row - 1, j + 1)
+                                Hyo3Kekka1(Row, j + 2) = ml.mao() & KanaNyuroku1(Row - 1, j + 1)
                             Else
                                 Hyo3Kekka1(Row, j + 2) = KenkokuSetugo1(i + 1, 13)
                             End If
@@ -115,14 +115,14 @@ RowFound:
                             ' rounding.
                             SetugoKekka1(Row, j + 2) = KenkokuSetugo1(i + 1, 23)    '表２の計算結果にno.23 = 設定値６の値を入力
                             If Val(SetugoKekka1(Row, j + 2)) < Val(NchiNyuroku1(Row - 1, j + 1)) And Val(NchiNyuroku1(Row - 1, j + 1)) > 0 Then
-                                Hyo3Kekka1(Row, j + 2) = mao() & KanaNyuroku1(Row - 1, j + 1)
+                                Hyo3Kekka1(Row, j + 2) = ml.mao() & KanaNyuroku1(Row - 1, j + 1)
                             Else
                                 Hyo3Kekka1(Row, j + 2) = KenkokuSetugo1(i + 1, 26)  '表２の計算結果にno.26 = 設定値９の値を入力
                             End If
                         End If
                     End If
                 End If
-                If SetugoKekka2(0, j + 2) = KenkokuSetugo2(i + 1, 1) And jun8 = lnv() Then
+                If SetugoKekka2(0, j + 2) = KenkokuSetugo2(i + 1, 1) And jun8 = ml.lnv() Then
                     If Val(SetugoKekka2(Row, j + 2)) = 0 Or Val(SetugoKekka2(Row, j + 2)) < Val(KenkokuSetugo2(i + 1, 10)) Then
                         If KenkokuSetugo2(i + 1, 10) < 0 Then
                             SetugoKekka2(Row, j + 2) = Fix(KenkokuSetugo2(i + 1, 10) * 100 - 0.5) / 100
@@ -130,7 +130,7 @@ RowFound:
                             SetugoKekka2(Row, j + 2) = Fix(KenkokuSetugo2(i + 1, 10) * 100 + 0.5) / 100
                         End If
                         If Val(SetugoKekka2(Row, j + 2)) < Val(NchiNyuroku2(Row - 1, j + 1)) And Val(NchiNyuroku2(Row - 1, j + 1)) > 0 Then
-                            Hyo3Kekka2(Row, j + 2) = mao() & KanaNyuroku2(Row - 1, j + 1)
+                            Hyo3Kekka2(Row, j + 2) = ml.mao() & KanaNyuroku2(Row - 1, j + 1)
                         Else
                             Hyo3Kekka2(Row, j + 2) = KenkokuSetugo2(i + 1, 13)
                         End If
@@ -152,19 +152,19 @@ Sinowari:
                                 ' The mark is found and removed as one character, so the label
                                 ' copied from the second table gets the luy() mark in place of the
                                 ' mao() mark.
-                                If Strings.Left(btv, 1) = mao() Then
+                                If Strings.Left(btv, 1) = ml.mao() Then
                                     btv = Mid(btv, 2)
                                 End If
-                                Hyo3Kekka1(j, i) = luy() & btv
+                                Hyo3Kekka1(j, i) = ml.luy() & btv
                             End If
                         End If
                     Else
                         If Hyo3Kekka1(j, i) <> Hyo3Kekka2(j, i) Then
                             btv = Hyo3Kekka2(j, i)
-                            If Strings.Left(btv, 1) = mao() Then
+                            If Strings.Left(btv, 1) = ml.mao() Then
                                 btv = Mid(btv, 2)
                             End If
-                            Hyo3Kekka1(j, i) = luy() & btv
+                            Hyo3Kekka1(j, i) = ml.luy() & btv
                         End If
                     End If
                     'ノンスパの途中の開き許容時に、設定値も許容する時は次段値も
@@ -176,7 +176,7 @@ Sinowari:
             'スパイラル解析-1 では表３を未入力にしておく
             For j = 1 To 52
                 For i = 1 To 52
-                    If Strings.Left(Hyo3Kekka1(j, i), 1) = luy() Then
+                    If Strings.Left(Hyo3Kekka1(j, i), 1) = ml.luy() Then
                         SetugoKekka1(j, i) = ""
                     End If
                 Next

@@ -1,5 +1,12 @@
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
+    Private moji1 As String
+    Private dannomozi As Single
+    Private sumiPrint As Single
+    Private typeNo As Integer
+    Private tyokaPrint As Single
+    Private gentenNo As Single
+    Private checksiji As Single
 
     ''' <summary>
     ''' Draws the header for floor typeNo: title, notes, coordinate table, optional corner counts
@@ -7,6 +14,8 @@ Partial Public Class insatu
     ''' mh.PLeft and mh.PTop in the page units of g.
     ''' </summary>
     Private Sub DrawHeader(ByVal g As Graphics)
+        Dim rowY As Single
+        Dim rowTopY As Single
         Dim overFlag, diffFlag As Integer
         Dim line() As Single
         Dim cnt1(), cnt2() As Object

@@ -2,8 +2,14 @@ Imports System.Drawing.Drawing2D
 Imports System.Drawing.Printing
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
+    Private BBB As Integer
+    Private Sizeyoko As Single
+    Private Sizetuc As Single
+    Private SizeLast As Single
 
     Private Sub PrintSetugoTable(oG6 As Graphics)
+        Dim bpq As String, bpo, bpp, bpr As Single
+        Dim BH As Single
 
         Dim F5() As Single
         Dim CHKFont As Font, CHKc As Integer, K3 As Integer, LineNo As Integer

@@ -2,6 +2,7 @@ Imports Microsoft.VisualBasic.CompilerServices
 
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
+    Private Kaiy As String
 
     ''' <summary>
     ''' Draws one calculation table per storey, j = 1 to Kaidate + 1, and stores the final ratios in
@@ -9,6 +10,10 @@ Partial Public Class insatu
     ''' page, and later storeys are skipped.
     ''' </summary>
     Private Sub insatuPrc38_4(ByVal g As Graphics)
+        Dim wk_y As Single
+        Dim wk_x As Single
+        Dim szkb50up As Single
+        Dim szkb1up As Single
         '地盤面ごとの壁量
 
         Dim objPen As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))

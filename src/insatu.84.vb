@@ -1,5 +1,6 @@
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
+    Private Sy As String
 
     ''' <summary>
     ''' Draws one whole report page onto aa. Every position is in page units, offset from PLeft
@@ -36,7 +37,7 @@ Partial Public Class insatu
         ' each change of size.
         fontSize = 12
         ff0 = New Drawing.Font(InsatuFont, fontSize, FontStyle.Regular) '印刷のタイトル6隅のプリントするフォント
-        Sy = PrintStrings.Ξύ
+        Sy = ml.Ξύ
         Dim sizesiz As System.Drawing.SizeF
         ' A layout width of 5000 is far wider than the page, so ordinary labels are measured
         ' as one unwrapped line. The measured width and height are then used to centre the
@@ -63,19 +64,19 @@ Partial Public Class insatu
         aa.DrawLine(myPen, PLeft, bqx, PLeft + 95, bqx)
         myPen.Width = 0.1
         bqx = bqx + 2.5
-        Sy = PrintStrings.ΓΞ
+        Sy = ml.ΓΞ
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 22.5 - sizesiz.Width / 2
         ' Text is centred on bqx by subtracting half its measured height, so bqx always marks
         ' the middle of the current row.
         PRN_vert = bqx - sizesiz.Height / 2
         aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-        Sy = PrintStrings.ΓΧ
+        Sy = ml.ΓΧ
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 57.5 - sizesiz.Width / 2
         PRN_vert = bqx - sizesiz.Height / 2
         aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-        Sy = PrintStrings.ΓΥ
+        Sy = ml.ΓΥ
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 82.5 - sizesiz.Width / 2
         PRN_vert = bqx - sizesiz.Height / 2
@@ -134,7 +135,7 @@ Partial Public Class insatu
             Or maincad.Label柱負担３径１階内任22.BackColor = Color.FromArgb(255, 192, 128) _
             Or maincad.Label柱負担３径１階内任23.BackColor = Color.FromArgb(255, 192, 128) Then
 
-            Sy = PrintStrings.Ξώ
+            Sy = ml.Ξώ
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             ' Notes start at PLeft + 105, which leaves a 10-unit gap to the right of the
             ' 95-wide table.
@@ -142,7 +143,7 @@ Partial Public Class insatu
             PRN_vert = bqx - sizesiz.Height / 2
             aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
         End If
-        Sy = PrintStrings.ΞЁ
+        Sy = ml.ΞЁ
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 105
         ' ΞЁ is always printed, one row pitch (5) below where Ξώ goes.
@@ -155,7 +156,7 @@ Partial Public Class insatu
         ' The second-storey area row is printed only when Kaidate = 1. Otherwise the table
         ' holds just the heading row and the first-storey row.
         If Kaidate = 1 Then
-            Sy = PrintStrings.lhr
+            Sy = ml.lhr
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 22.5 - sizesiz.Width / 2
             PRN_vert = bqx - sizesiz.Height / 2
@@ -174,7 +175,7 @@ Partial Public Class insatu
             aa.DrawLine(myPen, PLeft, bqx, PLeft + 95, bqx)
             bqx = bqx + 2.5
         End If
-        Sy = PrintStrings.lhq
+        Sy = ml.lhq
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 22.5 - sizesiz.Width / 2
         PRN_vert = bqx - sizesiz.Height / 2
@@ -219,7 +220,7 @@ Partial Public Class insatu
         ' first-storey code with bqy on a thick top rule and bqx 2.5 below it. A Kaidate other
         ' than 0 or 1 prints neither the second storey nor the ΞЂ heading.
         If Kaidate = 1 Then
-            Sy = PrintStrings.ΞЂ
+            Sy = ml.ΞЂ
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             ' ΞЂ is right-aligned to the table's right edge at PLeft + 180. bqx is 2.5 below
             ' the top rule, so bqx - 5 centres the text 2.5 above that rule, in the gap over
@@ -227,12 +228,12 @@ Partial Public Class insatu
             PRN_horiz = PLeft + 180 - sizesiz.Width
             PRN_vert = bqx - 5 - sizesiz.Height / 2
             aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-            Sy = PrintStrings.ΞЃ
+            Sy = ml.ΞЃ
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 3
             PRN_vert = bqx - sizesiz.Height / 2
             aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-            Sy = PrintStrings.ΞЄ
+            Sy = ml.ΞЄ
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             ' ΞЄ is centred at 150, the midpoint of the four result columns that run from 120
             ' to 180.
@@ -245,7 +246,7 @@ Partial Public Class insatu
             bqz = bqx
             aa.DrawLine(myPen, PLeft, bqx, PLeft + 180, bqx)
             bqx = bqx + 2.5
-            Sy = PrintStrings.ΞЅ
+            Sy = ml.ΞЅ
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             ' The column-head centres are 25 (5–45), 57.5 (45–70), 87.5 (70–105), 112.5
             ' (105–120), then 127.5, 142.5, 157.5 and 172.5 for the four 15-wide result
@@ -253,27 +254,27 @@ Partial Public Class insatu
             PRN_horiz = PLeft + 25 - sizesiz.Width / 2
             PRN_vert = bqx - sizesiz.Height / 2
             aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-            Sy = PrintStrings.ΒЬ
+            Sy = ml.ΒЬ
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 57.5 - sizesiz.Width / 2
             PRN_vert = bqx - sizesiz.Height / 2
             aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-            Sy = PrintStrings.ΞІ
+            Sy = ml.ΞІ
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 87.5 - sizesiz.Width / 2
             PRN_vert = bqx - sizesiz.Height / 2
             aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-            Sy = PrintStrings.ΞЇ
+            Sy = ml.ΞЇ
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 112.5 - sizesiz.Width / 2
             PRN_vert = bqx - sizesiz.Height / 2
             aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-            Sy = PrintStrings.ΕΡ
+            Sy = ml.ΕΡ
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 127.5 - sizesiz.Width / 2
             PRN_vert = bqx - sizesiz.Height / 2
             aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-            Sy = PrintStrings.ΕΏ
+            Sy = ml.ΕΏ
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 142.5 - sizesiz.Width / 2
             PRN_vert = bqx - sizesiz.Height / 2
@@ -284,7 +285,7 @@ Partial Public Class insatu
             ' 165 are still drawn.
             If maincad.Check柱負担３径２階外任1.Checked Then
 
-                Sy = maincad.Text柱負担３径２階外任11.Text & PrintStrings.kjh & maincad.Text柱負担３径２階外任12.Text
+                Sy = maincad.Text柱負担３径２階外任11.Text & ml.kjh & maincad.Text柱負担３径２階外任12.Text
                 sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
                 PRN_horiz = PLeft + 157.5 - sizesiz.Width / 2
                 PRN_vert = bqx - sizesiz.Height / 2
@@ -292,7 +293,7 @@ Partial Public Class insatu
             End If
             If maincad.Check柱負担３径２階外任2.Checked Then
 
-                Sy = maincad.Text柱負担３径２階外任21.Text & PrintStrings.kjh & maincad.Text柱負担３径２階外任22.Text
+                Sy = maincad.Text柱負担３径２階外任21.Text & ml.kjh & maincad.Text柱負担３径２階外任22.Text
                 sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
                 PRN_horiz = PLeft + 172.5 - sizesiz.Width / 2
                 PRN_vert = bqx - sizesiz.Height / 2
@@ -301,7 +302,7 @@ Partial Public Class insatu
             bqx = bqx + 2.5
             aa.DrawLine(myPen, PLeft, bqx, PLeft + 180, bqx)
             bqx = bqx + 2.5
-            Sy = PrintStrings.liy
+            Sy = ml.liy
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             ' The row label is centred at 2.5 in the 5-wide first column, whose divider is at
             ' PLeft + 5. A label wider than 5 spills past that divider.
@@ -388,7 +389,7 @@ Partial Public Class insatu
             bqx = bqx + 2.5
             ' Second data row. It has the same column positions and box rule as the first, and
             ' reads the …2 controls.
-            Sy = PrintStrings.liw
+            Sy = ml.liw
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 2.5 - sizesiz.Width / 2
             PRN_vert = bqx - sizesiz.Height / 2
@@ -459,7 +460,7 @@ Partial Public Class insatu
             aa.DrawLine(myPen, PLeft, bqx, PLeft + 180, bqx)
             bqx = bqx + 2.5
             ' Third data row. It reads the …3 controls and the 1053, 1203, 任13 and 任23 labels.
-            Sy = PrintStrings.liu
+            Sy = ml.liu
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 2.5 - sizesiz.Width / 2
             PRN_vert = bqx - sizesiz.Height / 2
@@ -550,12 +551,12 @@ Partial Public Class insatu
             bqx = bqx + 2.5
             ' This is the inner-column table for the second storey. Its layout matches the
             ' outer table row for row, using the 内 controls in place of 外.
-            Sy = PrintStrings.ΞЈ
+            Sy = ml.ΞЈ
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 3
             PRN_vert = bqx - sizesiz.Height / 2
             aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-            Sy = PrintStrings.ΞЄ
+            Sy = ml.ΞЄ
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 150 - sizesiz.Width / 2
             PRN_vert = bqx - sizesiz.Height / 2
@@ -565,32 +566,32 @@ Partial Public Class insatu
             bqz = bqx
             aa.DrawLine(myPen, PLeft, bqx, PLeft + 180, bqx)
             bqx = bqx + 2.5
-            Sy = PrintStrings.ΞЅ
+            Sy = ml.ΞЅ
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 25 - sizesiz.Width / 2
             PRN_vert = bqx - sizesiz.Height / 2
             aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-            Sy = PrintStrings.ΒЬ
+            Sy = ml.ΒЬ
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 57.5 - sizesiz.Width / 2
             PRN_vert = bqx - sizesiz.Height / 2
             aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-            Sy = PrintStrings.ΞІ
+            Sy = ml.ΞІ
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 87.5 - sizesiz.Width / 2
             PRN_vert = bqx - sizesiz.Height / 2
             aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-            Sy = PrintStrings.ΞЇ
+            Sy = ml.ΞЇ
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 112.5 - sizesiz.Width / 2
             PRN_vert = bqx - sizesiz.Height / 2
             aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-            Sy = PrintStrings.ΕΡ
+            Sy = ml.ΕΡ
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 127.5 - sizesiz.Width / 2
             PRN_vert = bqx - sizesiz.Height / 2
             aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-            Sy = PrintStrings.ΕΏ
+            Sy = ml.ΕΏ
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 142.5 - sizesiz.Width / 2
             PRN_vert = bqx - sizesiz.Height / 2
@@ -599,7 +600,7 @@ Partial Public Class insatu
             ' from two text boxes joined by kjh, printed only when checked.
             If maincad.Check柱負担３径２階内任1.Checked Then
 
-                Sy = maincad.Text柱負担３径２階内任11.Text & PrintStrings.kjh & maincad.Text柱負担３径２階内任12.Text
+                Sy = maincad.Text柱負担３径２階内任11.Text & ml.kjh & maincad.Text柱負担３径２階内任12.Text
                 sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
                 PRN_horiz = PLeft + 157.5 - sizesiz.Width / 2
                 PRN_vert = bqx - sizesiz.Height / 2
@@ -607,7 +608,7 @@ Partial Public Class insatu
             End If
             If maincad.Check柱負担３径２階内任2.Checked Then
 
-                Sy = maincad.Text柱負担３径２階内任21.Text & PrintStrings.kjh & maincad.Text柱負担３径２階内任22.Text
+                Sy = maincad.Text柱負担３径２階内任21.Text & ml.kjh & maincad.Text柱負担３径２階内任22.Text
                 sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
                 PRN_horiz = PLeft + 172.5 - sizesiz.Width / 2
                 PRN_vert = bqx - sizesiz.Height / 2
@@ -617,7 +618,7 @@ Partial Public Class insatu
             bqx = bqx + 2.5
             aa.DrawLine(myPen, PLeft, bqx, PLeft + 180, bqx)
             bqx = bqx + 2.5
-            Sy = PrintStrings.liy
+            Sy = ml.liy
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 2.5 - sizesiz.Width / 2
             PRN_vert = bqx - sizesiz.Height / 2
@@ -692,7 +693,7 @@ Partial Public Class insatu
             bqx = bqx + 2.5
             aa.DrawLine(myPen, PLeft, bqx, PLeft + 180, bqx)
             bqx = bqx + 2.5
-            Sy = PrintStrings.liw
+            Sy = ml.liw
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 2.5 - sizesiz.Width / 2
             PRN_vert = bqx - sizesiz.Height / 2
@@ -764,7 +765,7 @@ Partial Public Class insatu
             bqx = bqx + 2.5
             aa.DrawLine(myPen, PLeft, bqx, PLeft + 180, bqx)
             bqx = bqx + 2.5
-            Sy = PrintStrings.liu
+            Sy = ml.liu
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 2.5 - sizesiz.Width / 2
             PRN_vert = bqx - sizesiz.Height / 2
@@ -862,7 +863,7 @@ Partial Public Class insatu
         ' With Kaidate = 0, the ΞЂ heading is drawn here instead, in the same place relative
         ' to the top of the first table.
         If Kaidate = 0 Then
-            Sy = PrintStrings.ΞЂ
+            Sy = ml.ΞЂ
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 180 - sizesiz.Width
             PRN_vert = bqx - 5 - sizesiz.Height / 2
@@ -871,12 +872,12 @@ Partial Public Class insatu
 
         ' The first-storey outer table is always printed. Its layout and box rules are the
         ' same as the second-storey tables.
-        Sy = PrintStrings.ΞЉ
+        Sy = ml.ΞЉ
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 3
         PRN_vert = bqx - sizesiz.Height / 2
         aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-        Sy = PrintStrings.ΞЄ
+        Sy = ml.ΞЄ
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 150 - sizesiz.Width / 2
         PRN_vert = bqx - sizesiz.Height / 2
@@ -886,32 +887,32 @@ Partial Public Class insatu
         bqz = bqx
         aa.DrawLine(myPen, PLeft, bqx, PLeft + 180, bqx)
         bqx = bqx + 2.5
-        Sy = PrintStrings.ΞЅ
+        Sy = ml.ΞЅ
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 25 - sizesiz.Width / 2
         PRN_vert = bqx - sizesiz.Height / 2
         aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-        Sy = PrintStrings.ΒЬ
+        Sy = ml.ΒЬ
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 57.5 - sizesiz.Width / 2
         PRN_vert = bqx - sizesiz.Height / 2
         aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-        Sy = PrintStrings.ΞІ
+        Sy = ml.ΞІ
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 87.5 - sizesiz.Width / 2
         PRN_vert = bqx - sizesiz.Height / 2
         aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-        Sy = PrintStrings.ΞЇ
+        Sy = ml.ΞЇ
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 112.5 - sizesiz.Width / 2
         PRN_vert = bqx - sizesiz.Height / 2
         aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-        Sy = PrintStrings.ΕΡ
+        Sy = ml.ΕΡ
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 127.5 - sizesiz.Width / 2
         PRN_vert = bqx - sizesiz.Height / 2
         aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-        Sy = PrintStrings.ΕΏ
+        Sy = ml.ΕΏ
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 142.5 - sizesiz.Width / 2
         PRN_vert = bqx - sizesiz.Height / 2
@@ -919,7 +920,7 @@ Partial Public Class insatu
         ' Optional 任 headings for the first-storey outer table.
         If maincad.Check柱負担３径１階外任1.Checked Then
 
-            Sy = maincad.Text柱負担３径１階外任11.Text & PrintStrings.kjh & maincad.Text柱負担３径１階外任12.Text
+            Sy = maincad.Text柱負担３径１階外任11.Text & ml.kjh & maincad.Text柱負担３径１階外任12.Text
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 157.5 - sizesiz.Width / 2
             PRN_vert = bqx - sizesiz.Height / 2
@@ -927,7 +928,7 @@ Partial Public Class insatu
         End If
         If maincad.Check柱負担３径１階外任2.Checked Then
 
-            Sy = maincad.Text柱負担３径１階外任21.Text & PrintStrings.kjh & maincad.Text柱負担３径１階外任22.Text
+            Sy = maincad.Text柱負担３径１階外任21.Text & ml.kjh & maincad.Text柱負担３径１階外任22.Text
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 172.5 - sizesiz.Width / 2
             PRN_vert = bqx - sizesiz.Height / 2
@@ -936,7 +937,7 @@ Partial Public Class insatu
         bqx = bqx + 2.5
         aa.DrawLine(myPen, PLeft, bqx, PLeft + 180, bqx)
         bqx = bqx + 2.5
-        Sy = PrintStrings.liy
+        Sy = ml.liy
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 2.5 - sizesiz.Width / 2
         PRN_vert = bqx - sizesiz.Height / 2
@@ -1010,7 +1011,7 @@ Partial Public Class insatu
         bqx = bqx + 2.5
         aa.DrawLine(myPen, PLeft, bqx, PLeft + 180, bqx)
         bqx = bqx + 2.5
-        Sy = PrintStrings.liw
+        Sy = ml.liw
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 2.5 - sizesiz.Width / 2
         PRN_vert = bqx - sizesiz.Height / 2
@@ -1080,7 +1081,7 @@ Partial Public Class insatu
         bqx = bqx + 2.5
         aa.DrawLine(myPen, PLeft, bqx, PLeft + 180, bqx)
         bqx = bqx + 2.5
-        Sy = PrintStrings.liu
+        Sy = ml.liu
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 2.5 - sizesiz.Width / 2
         PRN_vert = bqx - sizesiz.Height / 2
@@ -1169,12 +1170,12 @@ Partial Public Class insatu
         ' no gap.
         bqy = bqx
         bqx = bqx + 2.5
-        Sy = PrintStrings.ΞЊ
+        Sy = ml.ΞЊ
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 3
         PRN_vert = bqx - sizesiz.Height / 2
         aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-        Sy = PrintStrings.ΞЄ
+        Sy = ml.ΞЄ
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 150 - sizesiz.Width / 2
         PRN_vert = bqx - sizesiz.Height / 2
@@ -1184,32 +1185,32 @@ Partial Public Class insatu
         bqz = bqx
         aa.DrawLine(myPen, PLeft, bqx, PLeft + 180, bqx)
         bqx = bqx + 2.5
-        Sy = PrintStrings.ΞЅ
+        Sy = ml.ΞЅ
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 25 - sizesiz.Width / 2
         PRN_vert = bqx - sizesiz.Height / 2
         aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-        Sy = PrintStrings.ΒЬ
+        Sy = ml.ΒЬ
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 57.5 - sizesiz.Width / 2
         PRN_vert = bqx - sizesiz.Height / 2
         aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-        Sy = PrintStrings.ΞІ
+        Sy = ml.ΞІ
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 87.5 - sizesiz.Width / 2
         PRN_vert = bqx - sizesiz.Height / 2
         aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-        Sy = PrintStrings.ΞЇ
+        Sy = ml.ΞЇ
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 112.5 - sizesiz.Width / 2
         PRN_vert = bqx - sizesiz.Height / 2
         aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-        Sy = PrintStrings.ΕΡ
+        Sy = ml.ΕΡ
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 127.5 - sizesiz.Width / 2
         PRN_vert = bqx - sizesiz.Height / 2
         aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-        Sy = PrintStrings.ΕΏ
+        Sy = ml.ΕΏ
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 142.5 - sizesiz.Width / 2
         PRN_vert = bqx - sizesiz.Height / 2
@@ -1217,7 +1218,7 @@ Partial Public Class insatu
         ' Optional 任 headings for the first-storey inner table.
         If maincad.Check柱負担３径１階内任1.Checked Then
 
-            Sy = maincad.Text柱負担３径１階内任11.Text & PrintStrings.kjh & maincad.Text柱負担３径１階内任12.Text
+            Sy = maincad.Text柱負担３径１階内任11.Text & ml.kjh & maincad.Text柱負担３径１階内任12.Text
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 157.5 - sizesiz.Width / 2
             PRN_vert = bqx - sizesiz.Height / 2
@@ -1225,7 +1226,7 @@ Partial Public Class insatu
         End If
         If maincad.Check柱負担３径１階内任2.Checked Then
 
-            Sy = maincad.Text柱負担３径１階内任21.Text & PrintStrings.kjh & maincad.Text柱負担３径１階内任22.Text
+            Sy = maincad.Text柱負担３径１階内任21.Text & ml.kjh & maincad.Text柱負担３径１階内任22.Text
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 172.5 - sizesiz.Width / 2
             PRN_vert = bqx - sizesiz.Height / 2
@@ -1235,7 +1236,7 @@ Partial Public Class insatu
         bqx = bqx + 2.5
         aa.DrawLine(myPen, PLeft, bqx, PLeft + 180, bqx)
         bqx = bqx + 2.5
-        Sy = PrintStrings.liy
+        Sy = ml.liy
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 2.5 - sizesiz.Width / 2
         PRN_vert = bqx - sizesiz.Height / 2
@@ -1310,7 +1311,7 @@ Partial Public Class insatu
         bqx = bqx + 2.5
         aa.DrawLine(myPen, PLeft, bqx, PLeft + 180, bqx)
         bqx = bqx + 2.5
-        Sy = PrintStrings.liw
+        Sy = ml.liw
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 2.5 - sizesiz.Width / 2
         PRN_vert = bqx - sizesiz.Height / 2
@@ -1383,7 +1384,7 @@ Partial Public Class insatu
         bqx = bqx + 2.5
         aa.DrawLine(myPen, PLeft, bqx, PLeft + 180, bqx)
         bqx = bqx + 2.5
-        Sy = PrintStrings.liu
+        Sy = ml.liu
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 2.5 - sizesiz.Width / 2
         PRN_vert = bqx - sizesiz.Height / 2
@@ -1480,7 +1481,7 @@ Partial Public Class insatu
         ' never gets the formula suffixes that the first-storey heading adds when Check柱小径数式有
         ' is checked.
         If Kaidate = 1 Then
-            Sy = PrintStrings.ΞЋ
+            Sy = ml.ΞЋ
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             ' The buckling table has six 30-wide columns: dividers at 30, 60, 90, 120 and 150,
             ' centres at 45, 75, 105, 135 and 165. The first column is left-aligned at PLeft +
@@ -1488,27 +1489,27 @@ Partial Public Class insatu
             PRN_horiz = PLeft + 3
             PRN_vert = bqx - sizesiz.Height / 2
             aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-            Sy = PrintStrings.ΞЌ
+            Sy = ml.ΞЌ
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 45 - sizesiz.Width / 2
             PRN_vert = bqx - sizesiz.Height / 2
             aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-            Sy = PrintStrings.ΞЎ
+            Sy = ml.ΞЎ
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 75 - sizesiz.Width / 2
             PRN_vert = bqx - sizesiz.Height / 2
             aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-            Sy = PrintStrings.ΞЏ
+            Sy = ml.ΞЏ
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 105 - sizesiz.Width / 2
             PRN_vert = bqx - sizesiz.Height / 2
             aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-            Sy = PrintStrings.Βэ
+            Sy = ml.Βэ
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 135 - sizesiz.Width / 2
             PRN_vert = bqx - sizesiz.Height / 2
             aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-            Sy = PrintStrings.ΞЄ
+            Sy = ml.ΞЄ
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 165 - sizesiz.Width / 2
             PRN_vert = bqx - sizesiz.Height / 2
@@ -1518,7 +1519,7 @@ Partial Public Class insatu
             bqx = bqx + 2.5
             ' The 105 row is printed with its row name left-aligned, and its five values are
             ' centred in the 30-wide columns.
-            Sy = PrintStrings.ΕΡ
+            Sy = ml.ΕΡ
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 3
             PRN_vert = bqx - sizesiz.Height / 2
@@ -1552,7 +1553,7 @@ Partial Public Class insatu
             bqx = bqx + 2.5
             aa.DrawLine(myPen, PLeft, bqx, PLeft + 180, bqx)
             bqx = bqx + 2.5
-            Sy = PrintStrings.ΕΏ
+            Sy = ml.ΕΏ
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 3
             PRN_vert = bqx - sizesiz.Height / 2
@@ -1592,7 +1593,7 @@ Partial Public Class insatu
                 bqx = bqx + 2.5
                 ' The row name is the same two-box text used as the column heading in the
                 ' sizing table.
-                Sy = maincad.Text柱負担３径２階外任11.Text & PrintStrings.kjh & maincad.Text柱負担３径２階外任12.Text
+                Sy = maincad.Text柱負担３径２階外任11.Text & ml.kjh & maincad.Text柱負担３径２階外任12.Text
                 sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
                 PRN_horiz = PLeft + 3
                 PRN_vert = bqx - sizesiz.Height / 2
@@ -1629,7 +1630,7 @@ Partial Public Class insatu
                 bqx = bqx + 2.5
                 aa.DrawLine(myPen, PLeft, bqx, PLeft + 180, bqx)
                 bqx = bqx + 2.5
-                Sy = maincad.Text柱負担３径２階外任21.Text & PrintStrings.kjh & maincad.Text柱負担３径２階外任22.Text
+                Sy = maincad.Text柱負担３径２階外任21.Text & ml.kjh & maincad.Text柱負担３径２階外任22.Text
                 sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
                 PRN_horiz = PLeft + 3
                 PRN_vert = bqx - sizesiz.Height / 2
@@ -1671,17 +1672,17 @@ Partial Public Class insatu
         End If
 
         ' The first-storey buckling heading is always printed.
-        Sy = PrintStrings.ΞА
+        Sy = ml.ΞА
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 3
         PRN_vert = bqx - sizesiz.Height / 2
         aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-        Sy = PrintStrings.ΞЌ
+        Sy = ml.ΞЌ
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 45 - sizesiz.Width / 2
         PRN_vert = bqx - sizesiz.Height / 2
         aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-        Sy = PrintStrings.ΞЎ
+        Sy = ml.ΞЎ
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 75 - sizesiz.Width / 2
         PRN_vert = bqx - sizesiz.Height / 2
@@ -1691,48 +1692,48 @@ Partial Public Class insatu
         ' after the heading, which stays centred at 75.
         If Check柱小径数式有.Checked Then
 
-            Sy = PrintStrings.lgl
+            Sy = ml.lgl
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 90 - sizesiz.Width
             PRN_vert = bqx - sizesiz.Height / 2
             aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
         End If
-        Sy = PrintStrings.ΞЏ
+        Sy = ml.ΞЏ
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 105 - sizesiz.Width / 2
         PRN_vert = bqx - sizesiz.Height / 2
         aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
         If Check柱小径数式有.Checked Then
 
-            Sy = PrintStrings.ΞБ
+            Sy = ml.ΞБ
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             ' Right-aligned to the edge of the 90–120 column.
             PRN_horiz = PLeft + 120 - sizesiz.Width
             PRN_vert = bqx - sizesiz.Height / 2
             aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
         End If
-        Sy = PrintStrings.Βэ
+        Sy = ml.Βэ
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 135 - sizesiz.Width / 2
         PRN_vert = bqx - sizesiz.Height / 2
         aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
         If Check柱小径数式有.Checked Then
 
-            Sy = PrintStrings.ΞВ
+            Sy = ml.ΞВ
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             ' Right-aligned to the edge of the 120–150 column.
             PRN_horiz = PLeft + 150 - sizesiz.Width
             PRN_vert = bqx - sizesiz.Height / 2
             aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
         End If
-        Sy = PrintStrings.ΞЄ
+        Sy = ml.ΞЄ
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 165 - sizesiz.Width / 2
         PRN_vert = bqx - sizesiz.Height / 2
         aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
         If Check柱小径数式有.Checked Then
 
-            Sy = PrintStrings.ΞГ
+            Sy = ml.ΞГ
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             ' Right-aligned to the table's right edge at 180.
             PRN_horiz = PLeft + 180 - sizesiz.Width
@@ -1742,7 +1743,7 @@ Partial Public Class insatu
         bqx = bqx + 2.5
         aa.DrawLine(myPen, PLeft, bqx, PLeft + 180, bqx)
         bqx = bqx + 2.5
-        Sy = PrintStrings.ΕΡ
+        Sy = ml.ΕΡ
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 3
         PRN_vert = bqx - sizesiz.Height / 2
@@ -1776,7 +1777,7 @@ Partial Public Class insatu
         bqx = bqx + 2.5
         aa.DrawLine(myPen, PLeft, bqx, PLeft + 180, bqx)
         bqx = bqx + 2.5
-        Sy = PrintStrings.ΕΏ
+        Sy = ml.ΕΏ
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 3
         PRN_vert = bqx - sizesiz.Height / 2
@@ -1814,7 +1815,7 @@ Partial Public Class insatu
             bqx = bqx + 2.5
             aa.DrawLine(myPen, PLeft, bqx, PLeft + 180, bqx)
             bqx = bqx + 2.5
-            Sy = maincad.Text柱負担３径１階外任11.Text & PrintStrings.kjh & maincad.Text柱負担３径１階外任12.Text
+            Sy = maincad.Text柱負担３径１階外任11.Text & ml.kjh & maincad.Text柱負担３径１階外任12.Text
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 3
             PRN_vert = bqx - sizesiz.Height / 2
@@ -1851,7 +1852,7 @@ Partial Public Class insatu
             bqx = bqx + 2.5
             aa.DrawLine(myPen, PLeft, bqx, PLeft + 180, bqx)
             bqx = bqx + 2.5
-            Sy = maincad.Text柱負担３径１階外任21.Text & PrintStrings.kjh & maincad.Text柱負担３径１階外任22.Text
+            Sy = maincad.Text柱負担３径１階外任21.Text & ml.kjh & maincad.Text柱負担３径１階外任22.Text
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 3
             PRN_vert = bqx - sizesiz.Height / 2
@@ -1906,62 +1907,62 @@ Partial Public Class insatu
         If Check柱小径数式有.Checked = True Then
             fontSize = 7
             ff0 = New Drawing.Font(InsatuFont, fontSize, FontStyle.Regular)
-            Sy = PrintStrings.ΞД
+            Sy = ml.ΞД
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 3
             PRN_vert = bqx - sizesiz.Height / 2
             aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-            Sy = PrintStrings.ΞЕ
+            Sy = ml.ΞЕ
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 65
             PRN_vert = bqx - sizesiz.Height / 2
             aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-            Sy = PrintStrings.ΞЖ
+            Sy = ml.ΞЖ
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 3
             PRN_vert = bqx + 3 - sizesiz.Height / 2
             aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-            Sy = PrintStrings.ΞЗ
+            Sy = ml.ΞЗ
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 3
             PRN_vert = bqx + 6 - sizesiz.Height / 2
             aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-            Sy = PrintStrings.ΞИ
+            Sy = ml.ΞИ
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 65
             PRN_vert = bqx + 6 - sizesiz.Height / 2
             aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-            Sy = PrintStrings.ΞЙ
+            Sy = ml.ΞЙ
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat)
             PRN_horiz = PLeft + 123
             PRN_vert = bqx + 6 - sizesiz.Height / 2
             aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-            Sy = PrintStrings.ΞК
+            Sy = ml.ΞК
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 3
             PRN_vert = bqx + 9 - sizesiz.Height / 2
             aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-            Sy = PrintStrings.ΞЛ
+            Sy = ml.ΞЛ
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 65
             PRN_vert = bqx + 9 - sizesiz.Height / 2
             aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-            Sy = PrintStrings.ΞМ
+            Sy = ml.ΞМ
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 3
             PRN_vert = bqx + 12 - sizesiz.Height / 2
             aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-            Sy = PrintStrings.ΞН
+            Sy = ml.ΞН
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 3
             PRN_vert = bqx + 15 - sizesiz.Height / 2
             aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-            Sy = PrintStrings.ΞО
+            Sy = ml.ΞО
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 3
             PRN_vert = bqx + 18 - sizesiz.Height / 2
             aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-            Sy = PrintStrings.ΞП
+            Sy = ml.ΞП
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 3
             PRN_vert = bqx + 21 - sizesiz.Height / 2
@@ -1977,7 +1978,7 @@ Partial Public Class insatu
         ' with 6 added before the rule.
         fontSize = 12
         ff0 = New Drawing.Font(InsatuFont, fontSize, FontStyle.Regular)
-        Sy = PrintStrings.ΒЛ
+        Sy = ml.ΒЛ
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + (180 - sizesiz.Width) / 2
         PRN_vert = bqx
@@ -1995,27 +1996,27 @@ Partial Public Class insatu
 
         ' The small-diameter table has dividers at 20, 60, 100 and 140 and column centres of
         ' 10, 40, 80, 120 and 160.
-        Sy = PrintStrings.lmh
+        Sy = ml.lmh
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 10 - sizesiz.Width / 2
         PRN_vert = bqx - sizesiz.Height / 2
         aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-        Sy = PrintStrings.ΞЅ
+        Sy = ml.ΞЅ
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 40 - sizesiz.Width / 2
         PRN_vert = bqx - sizesiz.Height / 2
         aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-        Sy = PrintStrings.ΒЬ
+        Sy = ml.ΒЬ
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 80 - sizesiz.Width / 2
         PRN_vert = bqx - sizesiz.Height / 2
         aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-        Sy = PrintStrings.ΒЪ
+        Sy = ml.ΒЪ
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 120 - sizesiz.Width / 2
         PRN_vert = bqx - sizesiz.Height / 2
         aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-        Sy = PrintStrings.ΞР
+        Sy = ml.ΞР
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 160 - sizesiz.Width / 2
         PRN_vert = bqx - sizesiz.Height / 2
@@ -2025,7 +2026,7 @@ Partial Public Class insatu
         bqx = bqx + 2.5
         ' The second-storey material row is printed only when Kaidate = 1.
         If Kaidate = 1 Then
-            Sy = PrintStrings.mzp
+            Sy = ml.mzp
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 10 - sizesiz.Width / 2
             PRN_vert = bqx - sizesiz.Height / 2
@@ -2056,7 +2057,7 @@ Partial Public Class insatu
             bqx = bqx + 2.5
         End If
 
-        Sy = PrintStrings.moy
+        Sy = ml.moy
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 10 - sizesiz.Width / 2
         PRN_vert = bqx - sizesiz.Height / 2
@@ -2090,28 +2091,28 @@ Partial Public Class insatu
         bqx = bqx + 0.5
         aa.DrawLine(myPen, PLeft, bqx, PLeft + 180, bqx)
         bqx = bqx + 2.5
-        Sy = PrintStrings.lmh
+        Sy = ml.lmh
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 10 - sizesiz.Width / 2
         PRN_vert = bqx - sizesiz.Height / 2
         aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
         ' The result part has its own heading row inside the same frame.
-        Sy = PrintStrings.ΞС
+        Sy = ml.ΞС
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 40 - sizesiz.Width / 2
         PRN_vert = bqx - sizesiz.Height / 2
         aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-        Sy = PrintStrings.ΞТ
+        Sy = ml.ΞТ
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 80 - sizesiz.Width / 2
         PRN_vert = bqx - sizesiz.Height / 2
         aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-        Sy = PrintStrings.Βэ
+        Sy = ml.Βэ
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 120 - sizesiz.Width / 2
         PRN_vert = bqx - sizesiz.Height / 2
         aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
-        Sy = PrintStrings.ΞУ
+        Sy = ml.ΞУ
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 160 - sizesiz.Width / 2
         PRN_vert = bqx - sizesiz.Height / 2
@@ -2121,7 +2122,7 @@ Partial Public Class insatu
         bqx = bqx + 2.5
         ' The second-storey result row is printed only when Kaidate = 1.
         If Kaidate = 1 Then
-            Sy = PrintStrings.mzp
+            Sy = ml.mzp
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 10 - sizesiz.Width / 2
             PRN_vert = bqx - sizesiz.Height / 2
@@ -2141,11 +2142,11 @@ Partial Public Class insatu
             ' Val reads the number at the start of the label text, so "120.5" gives 120.5 and
             ' gets the ΞФ suffix. Empty or non-numeric text gives 0, so it also gets ΞФ.
             If Val(Sy) <= 150 Then
-                Sy = Sy + PrintStrings.ΞФ
+                Sy = Sy + ml.ΞФ
             ElseIf Val(Sy) = 150 Then
-                Sy = Sy + PrintStrings.ΞЧ
+                Sy = Sy + ml.ΞЧ
             ElseIf Val(Sy) = 150 Then
-                Sy = Sy + PrintStrings.ΞЦ
+                Sy = Sy + ml.ΞЦ
             End If
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 120 - sizesiz.Width / 2
@@ -2160,7 +2161,7 @@ Partial Public Class insatu
             aa.DrawLine(myPen, PLeft, bqx, PLeft + 180, bqx)
             bqx = bqx + 2.5
         End If
-        Sy = PrintStrings.moy
+        Sy = ml.moy
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 10 - sizesiz.Width / 2
         PRN_vert = bqx - sizesiz.Height / 2
@@ -2178,11 +2179,11 @@ Partial Public Class insatu
         Sy = maincad.Label詳細柱負担１階有効細.Text
         ' The first storey uses the same slenderness suffix rule as the second.
         If Val(Sy) <= 150 Then
-            Sy = Sy + PrintStrings.ΞФ
+            Sy = Sy + ml.ΞФ
         ElseIf Val(Sy) = 150 Then
-            Sy = Sy + PrintStrings.ΞЧ
+            Sy = Sy + ml.ΞЧ
         ElseIf Val(Sy) = 150 Then
-            Sy = Sy + PrintStrings.ΞЦ
+            Sy = Sy + ml.ΞЦ
         End If
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         PRN_horiz = PLeft + 120 - sizesiz.Width / 2
@@ -2212,7 +2213,7 @@ Partial Public Class insatu
         If maincad.Text詳細柱負担補足事項.Text <> "" Then
 
             bqx = bqx + 2.5
-            Sy = PrintStrings.Λқ
+            Sy = ml.Λқ
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
             PRN_horiz = PLeft + 10 - sizesiz.Width / 2
             PRN_vert = bqx - sizesiz.Height / 2
@@ -2257,8 +2258,8 @@ nnn:
         ' The error banner is 72 point, bold and silver, using the font family PrintStrings.Ό
         ' rather than InsatuFont.
         fontSize = 72
-        ff0 = New Drawing.Font(PrintStrings.Ό, fontSize, FontStyle.Bold)
-        Sy = PrintStrings.nxn
+        ff0 = New Drawing.Font(ml.Ό, fontSize, FontStyle.Bold)
+        Sy = ml.nxn
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
         ' The banner is centred horizontally on 105 measured from the page origin, with no
         ' PLeft added. Vertically it is centred at PTop + 140.

@@ -1,5 +1,9 @@
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
+    Private txt1 As String
+    Private KBHaichiX As Single
+    Private KBHaichiY As Single
+    Private Kosu As Single
 
     ''' <summary>
     ''' Draws the specification table on the wall-check sheet: a centred title, then a grid of label
@@ -8,6 +12,7 @@ Partial Public Class insatu
     ''' appear.
     ''' </summary>
     Private Sub 仕様表(ByVal g As System.Drawing.Graphics)
+        Dim LineY As Single
 
         Dim kp As New System.Drawing.Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim myBrush As New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))

@@ -133,7 +133,7 @@ Partial Public Class insatu
             aklj = bqx - am.Height / 2
             ' The position was computed from the full text, so after it is cut at ml.luy() the
             ' shortened text keeps the left edge of the full, centred string.
-            If InStr(btv, ml.luy()) > 0 Then btv = Left(btv, InStr(btv, ml.luy()) - 1)
+            If InStr(btv, ml.luy()) > 0 Then btv = Strings.Left(btv, InStr(btv, ml.luy()) - 1)
             aa.DrawString(btv, ab, Brushes.Black, ajkj, aklj)
         Next
 

@@ -17,23 +17,23 @@ Partial Public Class insatu
     Dim flag1 As Boolean = False
     Dim flag2 As Boolean = False
     Dim text1 As String
-    Dim flag3 As Boolean = False
-    Dim flag4 As Boolean = False
-    Dim flag5 As Boolean = False
+    Dim boo As Boolean = False
+    Dim bop As Boolean = False
+    Dim boq As Boolean = False
     ''' <summary>
     ''' VB array bounds are upper indexes, not lengths, so this array holds 41 elements, 0 to 40.
     ''' </summary>
-    Dim items1(40) As Object
-    Dim item1 As Object
-    Dim item2 As Object
-    Dim text2 As String
-    Dim sizes1(2) As Single
-    Dim sizes2(2) As Single
+    Dim bor(40) As Object
+    Dim bos As Object
+    Dim bot As Object
+    Dim bou As String
+    Dim bov(2) As Single
+    Dim bow(2) As Single
     Dim flag6 As Boolean = False
     Dim text3 As String
-    Dim number1 As Integer = 0
-    Dim number2 As Integer = 0
-    Dim number3 As Integer = 0
+    Dim boz As Integer = 0
+    Dim bpa As Integer = 0
+    Dim bpb As Integer = 0
     Dim number4 As Integer = 0
     ''' <summary>
     ''' Read once, when the form instance is created. Later changes to the temp location are not
@@ -41,7 +41,7 @@ Partial Public Class insatu
     ''' </summary>
     Dim TempPath As String = Path.GetTempPath()
     Dim number5 As Integer
-    Dim number6 As Integer
+    Dim bpf As Integer
     Dim flag7 As Boolean = False
     Dim number7 As Integer
     Dim item3 As Object
@@ -53,31 +53,31 @@ Partial Public Class insatu
     ''' </summary>
     Dim number11 As Integer = 1
     Dim number12 As Integer
-    Dim flag8 As Boolean
-    Dim flag9 As Boolean
-    Dim flag10 As Boolean
-    Dim flag11 As Boolean
+    Dim bpo As Boolean
+    Dim bpp As Boolean
+    Dim bpq As Boolean
+    Dim bpr As Boolean
     Dim number13 As Integer
     Dim number14 As Integer
     Dim number15 As Integer
     Dim number16 As Integer
     Dim item4 As Object
-    Dim item5 As Object
+    Dim bpx As Object
     Dim item6 As Object
     Dim item7 As Object
     ''' <summary>
     ''' Both dimensions are upper bounds, so this table is 4 by 2, or 8 cells.
     ''' </summary>
     Dim itemTable1(3, 1) As Object
-    Dim item8 As Object
+    Dim bqb As Object
     Dim number17 As Integer
-    Dim flag12 As Boolean
+    Dim bqd As Boolean
     Dim flag13 As Boolean
-    Dim flag14 As Boolean
+    Dim bqf As Boolean
     Dim number18 As Integer
-    Dim number19 As Integer
-    Dim number20 As Integer
-    Dim flag15 As Boolean
+    Dim bqh As Integer
+    Dim bqi As Integer
+    Dim bqj As Boolean
     Dim item9 As Object
     Dim item10 As Object
     Dim number21 As Integer
@@ -85,21 +85,21 @@ Partial Public Class insatu
     Dim item12 As Object
     Dim item13 As Object
     Dim item14 As Object
-    Dim numbers1(3) As Integer
-    Dim numbers2(3) As Integer
-    Dim numbers3(3) As Integer
-    Dim numbers4(3) As Integer
+    Dim bqr(3) As Integer
+    Dim bqs(3) As Integer
+    Dim bqt(3) As Integer
+    Dim bqu(3) As Integer
     Dim text4 As String
     Dim size1 As Single
     Dim size2 As Single
     Dim size3 As Single
     Dim size4 As Single
-    Dim size5 As Single
-    Dim size6 As Single
-    Dim size7 As Single
+    Dim bra As Single
+    Dim brb As Single
+    Dim brc As Single
     Dim number22 As Integer
     Dim flag16 As Boolean
-    Dim flag17 As Boolean
+    Dim brf As Boolean
     Dim item15 As Object
     Dim item16 As Object
     Dim flag18 As Boolean
@@ -136,28 +136,28 @@ Partial Public Class insatu
     Dim item21 As Object
     Dim item22 As Object
     Dim number23 As Integer
-    Dim number24 As Integer
+    Dim bsq As Integer
     Dim item23 As Object
     Dim item24 As Object
     Dim flag19 As Boolean
     Dim flag20 As Boolean
     Dim item25 As Object
-    Dim item26 As Object
+    Dim bsw As Object
     Dim item27 As Object
     Dim item28 As Object
-    Dim item29 As Object
+    Dim bsz As Object
     Dim flag21 As Boolean
     ''' <summary>
     ''' Holds 21 by 4, or 84 cells.
     ''' </summary>
     Dim itemTable2(20, 3) As Object
     Dim item30 As Object
-    Dim itemTable3(2, 4) As Object
-    Dim itemTable4(2, 4) As Object
-    Dim items2(35) As Object
+    Dim btd(2, 4) As Object
+    Dim bte(2, 4) As Object
+    Dim btf(35) As Object
     Dim number25 As Integer
     Dim items3(30) As Object
-    Dim number26 As Integer = 0
+    Dim bti As Integer = 0
     Dim item31 As Object
     Dim items4(9) As Object
     Dim items5(9) As Object
@@ -166,12 +166,12 @@ Partial Public Class insatu
     Dim item32 As Object
     Dim item33 As Object
     Dim item34 As Object
-    Dim flag22 As Boolean
+    Dim btr As Boolean
     Dim item35 As Object
     Dim item36 As Object
     Dim flag23 As Boolean
     ''' <summary>
-    ''' text5 and text6 start as empty strings rather than Nothing. text1 to text4 and text7 start
+    ''' text5 and text6 start as empty strings rather than Nothing. text1, bou, text3, text4 and text7 start
     ''' as Nothing.
     ''' </summary>
     Dim text5 As String = ""
