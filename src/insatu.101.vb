@@ -346,9 +346,9 @@ Partial Public Class insatu
                 If bpn = 2 Then
                     btv = CStr(ma.mh.Seino_KabeSyuturyokuData2X(i, 4))
                 End If
-                ' tbq runs after btv is set and before it is measured and drawn; the order must
+                ' Choice_Syouryaku runs after btv is set and before it is measured and drawn; the order must
                 ' stay this way.
-                Call tbq()
+                Call Choice_Syouryaku()
                 sz = Gs.MeasureString(btv, My_Font, 2000, sf)
                 myleft = CSng(ma.mh.PLeft + 60)
                 mytop = CSng(bqx + (ma.mh.KabeMaisuDataX(bpn) + i) * 3)
@@ -421,7 +421,7 @@ Partial Public Class insatu
                 If bpn = 2 Then
                     btv = CStr(ma.mh.Seino_KabeSyuturyokuData2Y(i, 4))
                 End If
-                Call tbq()
+                Call Choice_Syouryaku()
                 sz = Gs.MeasureString(btv, My_Font, 2000, sf)
                 myleft = CSng(ma.mh.PLeft + 150)
                 mytop = CSng(bqx + (ma.mh.KabeMaisuDataY(bpn) + i) * 3)
