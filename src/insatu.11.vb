@@ -13,11 +13,11 @@ Partial Public Class insatu
     ''' to LineCount; columns 1 to 4 hold a line's two end points and column 5 its area text.
     ''' </summary>
     Private Sub d(ByVal aa As Graphics)
+        Dim xx, yy As Single
         Dim hyozi As String
         Dim tenzure4(4) As Object
         Dim hissu4(4) As Object
         Dim kaitenXY(3, 1) As Object
-        Dim xx, yy As Single
         ' Rows 1 to 30 hold one vertex each and row 0 stays unused. Columns 1 and 2 hold x and y;
         ' the other columns are not used.
         Dim kaiten4(30, 4) As Object

@@ -6,9 +6,9 @@ Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 
     Private Sub 寸法値表示(ByVal G As Graphics)
-        Dim cnt As Integer
         '２５　寸法値表示
         Dim p As New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
+        Dim cnt As Integer
         Dim Lv(4) As Integer
 
         If mh.LineCount Then

@@ -7,9 +7,9 @@ Partial Public Class insatu
     ''' in an upside-down coordinate space so that it reads upright.
     ''' </summary>
     Private Sub bwk(ByVal aa As System.Drawing.Graphics)
+        Dim L, i As Integer  '作画用補助変数
         Dim Mukix(4) As Object
         Dim Mukiy(4) As Object
-        Dim L, i As Integer  '作画用補助変数
         Dim Lx(4), Mx(3), My(3) As Integer
 
         Dim MojiFont As System.Drawing.Font

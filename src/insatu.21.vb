@@ -12,9 +12,9 @@ Partial Public Class insatu
     Private OutStr As String
 
     Private Sub Kasutim1(ByVal g As Graphics)
-        Dim w As Integer
 
         Dim MyData(4) As Single
+        Dim w As Integer
         Dim myFontSize As Single = 9
         Dim myPen As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim mySS As New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))

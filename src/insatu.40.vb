@@ -4,12 +4,12 @@ Partial Public Class insatu
 
     '　  面積表の印刷（耐火）
     Private Sub W(ByVal g As Graphics)
-        Dim tenkyokuLimit As Single
-        Dim cc As Single
         ' Draws the floor-area table for level bpn at tenkyokuLimit, then its subtotal and
         ' summary rows, then an optional ventilation table. tenkyokuLimit, cc, pstr, bst, bsu
         ' and bpn are all written here. Table rows are 3 page units apart.
         Const ThinLine As Single = 0.1
+        Dim tenkyokuLimit As Single
+        Dim cc As Single
         Const ThinLine3 As Single = 0.3
         ' Full table width. Every rule and the right border span PLeft to PLeft + 182, while
         ' the title is centred in 180.

@@ -12,11 +12,11 @@ Partial Public Class insatu
     ''' may have been changed to 2, and PMEi sits just below the frame.
     ''' </summary>
     Private Sub 壁量集計ç(ByVal ｺｳ As Graphics)
+
+        Dim p0 As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim PMEi As Single
         Dim PMEj As Single
         Dim PMEk As Single
-
-        Dim p0 As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
 
         Dim PF9 As Single = 9
         Dim PFont As Font = New Font(mh.InsatuFont, PF9, FontStyle.Regular)

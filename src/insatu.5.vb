@@ -1,10 +1,10 @@
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
     Private Sub San(ByVal e As Graphics)
+        Dim Line1, pen1 As System.Drawing.Pen
         Dim LLmoji As String
         Dim saedX As Single
         Dim saedY As Single
-        Dim Line1, pen1 As System.Drawing.Pen
         Dim Line2 As System.Drawing.SolidBrush
         Dim FontObj As Font
         Dim FontSize As Single

@@ -8,9 +8,9 @@ Partial Public Class insatu
     Private kuti As Single
 
     Private Sub A(ByVal aa As System.Drawing.Graphics)
+        Dim sc As Integer
         Dim ck As Single
         Dim ibc As Single
-        Dim sc As Integer
         Dim mc As Object
         Dim dc As Object
         Dim i As Integer

@@ -14,9 +14,9 @@ Partial Public Class insatu
     ''' mh.PLeft and mh.PTop in the page units of g.
     ''' </summary>
     Private Sub DrawHeader(ByVal g As Graphics)
+        Dim overFlag, diffFlag As Integer
         Dim rowY As Single
         Dim rowTopY As Single
-        Dim overFlag, diffFlag As Integer
         Dim line() As Single
         Dim cnt1(), cnt2() As Object
         Dim jfont As Font

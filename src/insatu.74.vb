@@ -8,10 +8,10 @@ Partial Public Class insatu
     Private SizeLast As Single
 
     Private Sub PrintSetugoTable(oG6 As Graphics)
-        Dim bpq As String, bpo, bpp, bpr As Single
-        Dim BH As Single
 
         Dim F5() As Single
+        Dim bpq As String, bpo, bpp, bpr As Single
+        Dim BH As Single
         Dim CHKFont As Font, CHKc As Integer, K3 As Integer, LineNo As Integer
         Dim CHK断面1 As Integer, CHK断面2 As Integer
         Dim preY1 As Single, SizeMojiOrg As Single

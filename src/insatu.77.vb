@@ -10,13 +10,13 @@ Partial Public Class insatu
     ''' page, and later storeys are skipped.
     ''' </summary>
     Private Sub insatuPrc38_4(ByVal g As Graphics)
+        '地盤面ごとの壁量
+
+        Dim objPen As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim wk_y As Single
         Dim wk_x As Single
         Dim szkb50up As Single
         Dim szkb1up As Single
-        '地盤面ごとの壁量
-
-        Dim objPen As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim objF As Font
         Dim FSize As Single = 9
         objF = New Font(ma.mh.InsatuFont, FSize, FontStyle.Regular)      'フォント作成

@@ -12,9 +12,9 @@ Partial Public Class insatu
     ''' appear.
     ''' </summary>
     Private Sub 仕様表(ByVal g As System.Drawing.Graphics)
-        Dim LineY As Single
 
         Dim kp As New System.Drawing.Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
+        Dim LineY As Single
         Dim myBrush As New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))
         ' Create font and brush.
         Dim sz As Single = 9
