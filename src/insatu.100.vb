@@ -209,7 +209,7 @@ Partial Public Class insatu
         End If
     End Sub
     ''' <summary>
-    ''' Sets one flag per wall group and column 9 value found in the drawing data. wallTypeFlags
+    ''' Sets one flag per wall group and column 9 value found in the drawing data. btf
     ''' must hold at least 36 entries.
     ''' </summary>
     Private Sub 壁倍率合計集計()
@@ -217,7 +217,7 @@ Partial Public Class insatu
         ' Flags are cleared on every call, so entries never carry over between runs. Entry 0 is
         ' never set.
         For a = 0 To 35
-            wallTypeFlags(a) = 0
+            btf(a) = 0
         Next
         ' A LineCount of zero skips the scan. CadData rows are read from 1.
         If ma.mh.LineCount Then
@@ -228,47 +228,47 @@ Partial Public Class insatu
                 ' maps to 5k+5. For example, the third group with value 1 sets entry 15. Other
                 ' values set nothing. Flags are only set to 1, so repeated matches change nothing.
                 If ma.mh.CadData(a, 0) = 41 And printText = ma.ml.Γ() Then
-                    If ma.mh.CadData(a, 9) = 2 Then wallTypeFlags(1) = 1
-                    If ma.mh.CadData(a, 9) = 3 Then wallTypeFlags(2) = 1
-                    If ma.mh.CadData(a, 9) = 4 Then wallTypeFlags(3) = 1
-                    If ma.mh.CadData(a, 9) = 5 Then wallTypeFlags(4) = 1
-                    If ma.mh.CadData(a, 9) = 1 Then wallTypeFlags(5) = 1
+                    If ma.mh.CadData(a, 9) = 2 Then btf(1) = 1
+                    If ma.mh.CadData(a, 9) = 3 Then btf(2) = 1
+                    If ma.mh.CadData(a, 9) = 4 Then btf(3) = 1
+                    If ma.mh.CadData(a, 9) = 5 Then btf(4) = 1
+                    If ma.mh.CadData(a, 9) = 1 Then btf(5) = 1
                 ElseIf ma.mh.CadData(a, 0) = 41 And printText = ma.ml.Α() Then
-                    If ma.mh.CadData(a, 9) = 2 Then wallTypeFlags(6) = 1
-                    If ma.mh.CadData(a, 9) = 3 Then wallTypeFlags(7) = 1
-                    If ma.mh.CadData(a, 9) = 4 Then wallTypeFlags(8) = 1
-                    If ma.mh.CadData(a, 9) = 5 Then wallTypeFlags(9) = 1
-                    If ma.mh.CadData(a, 9) = 1 Then wallTypeFlags(10) = 1
+                    If ma.mh.CadData(a, 9) = 2 Then btf(6) = 1
+                    If ma.mh.CadData(a, 9) = 3 Then btf(7) = 1
+                    If ma.mh.CadData(a, 9) = 4 Then btf(8) = 1
+                    If ma.mh.CadData(a, 9) = 5 Then btf(9) = 1
+                    If ma.mh.CadData(a, 9) = 1 Then btf(10) = 1
                 ElseIf ma.mh.CadData(a, 0) = 41 And printText = ma.ml.Λ() Then
-                    If ma.mh.CadData(a, 9) = 2 Then wallTypeFlags(11) = 1
-                    If ma.mh.CadData(a, 9) = 3 Then wallTypeFlags(12) = 1
-                    If ma.mh.CadData(a, 9) = 4 Then wallTypeFlags(13) = 1
-                    If ma.mh.CadData(a, 9) = 5 Then wallTypeFlags(14) = 1
-                    If ma.mh.CadData(a, 9) = 1 Then wallTypeFlags(15) = 1
+                    If ma.mh.CadData(a, 9) = 2 Then btf(11) = 1
+                    If ma.mh.CadData(a, 9) = 3 Then btf(12) = 1
+                    If ma.mh.CadData(a, 9) = 4 Then btf(13) = 1
+                    If ma.mh.CadData(a, 9) = 5 Then btf(14) = 1
+                    If ma.mh.CadData(a, 9) = 1 Then btf(15) = 1
                 ElseIf ma.mh.CadData(a, 0) = 41 And printText = ma.ml.Ι() Then
-                    If ma.mh.CadData(a, 9) = 2 Then wallTypeFlags(16) = 1
-                    If ma.mh.CadData(a, 9) = 3 Then wallTypeFlags(17) = 1
-                    If ma.mh.CadData(a, 9) = 4 Then wallTypeFlags(18) = 1
-                    If ma.mh.CadData(a, 9) = 5 Then wallTypeFlags(19) = 1
-                    If ma.mh.CadData(a, 9) = 1 Then wallTypeFlags(20) = 1
+                    If ma.mh.CadData(a, 9) = 2 Then btf(16) = 1
+                    If ma.mh.CadData(a, 9) = 3 Then btf(17) = 1
+                    If ma.mh.CadData(a, 9) = 4 Then btf(18) = 1
+                    If ma.mh.CadData(a, 9) = 5 Then btf(19) = 1
+                    If ma.mh.CadData(a, 9) = 1 Then btf(20) = 1
                 ElseIf ma.mh.CadData(a, 0) = 41 And printText = ma.ml.τ() Then
-                    If ma.mh.CadData(a, 9) = 2 Then wallTypeFlags(21) = 1
-                    If ma.mh.CadData(a, 9) = 3 Then wallTypeFlags(22) = 1
-                    If ma.mh.CadData(a, 9) = 4 Then wallTypeFlags(23) = 1
-                    If ma.mh.CadData(a, 9) = 5 Then wallTypeFlags(24) = 1
-                    If ma.mh.CadData(a, 9) = 1 Then wallTypeFlags(25) = 1
+                    If ma.mh.CadData(a, 9) = 2 Then btf(21) = 1
+                    If ma.mh.CadData(a, 9) = 3 Then btf(22) = 1
+                    If ma.mh.CadData(a, 9) = 4 Then btf(23) = 1
+                    If ma.mh.CadData(a, 9) = 5 Then btf(24) = 1
+                    If ma.mh.CadData(a, 9) = 1 Then btf(25) = 1
                 ElseIf ma.mh.CadData(a, 0) = 41 And printText = ma.ml.μ() Then
-                    If ma.mh.CadData(a, 9) = 2 Then wallTypeFlags(26) = 1
-                    If ma.mh.CadData(a, 9) = 3 Then wallTypeFlags(27) = 1
-                    If ma.mh.CadData(a, 9) = 4 Then wallTypeFlags(28) = 1
-                    If ma.mh.CadData(a, 9) = 5 Then wallTypeFlags(29) = 1
-                    If ma.mh.CadData(a, 9) = 1 Then wallTypeFlags(30) = 1
+                    If ma.mh.CadData(a, 9) = 2 Then btf(26) = 1
+                    If ma.mh.CadData(a, 9) = 3 Then btf(27) = 1
+                    If ma.mh.CadData(a, 9) = 4 Then btf(28) = 1
+                    If ma.mh.CadData(a, 9) = 5 Then btf(29) = 1
+                    If ma.mh.CadData(a, 9) = 1 Then btf(30) = 1
                 ElseIf ma.mh.CadData(a, 0) = 41 And printText = ma.ml.knv() Then
-                    If ma.mh.CadData(a, 9) = 2 Then wallTypeFlags(31) = 1
-                    If ma.mh.CadData(a, 9) = 3 Then wallTypeFlags(32) = 1
-                    If ma.mh.CadData(a, 9) = 4 Then wallTypeFlags(33) = 1
-                    If ma.mh.CadData(a, 9) = 5 Then wallTypeFlags(34) = 1
-                    If ma.mh.CadData(a, 9) = 1 Then wallTypeFlags(35) = 1
+                    If ma.mh.CadData(a, 9) = 2 Then btf(31) = 1
+                    If ma.mh.CadData(a, 9) = 3 Then btf(32) = 1
+                    If ma.mh.CadData(a, 9) = 4 Then btf(33) = 1
+                    If ma.mh.CadData(a, 9) = 5 Then btf(34) = 1
+                    If ma.mh.CadData(a, 9) = 1 Then btf(35) = 1
                 End If
             Next
         End If

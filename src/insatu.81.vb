@@ -2481,9 +2481,9 @@ Partial Public Class insatu
             g.DrawString(btv, fnt, Brushes.Black, x, y)
             bou = maincad.Text柱負担補足事項.Text
             bot = 90
-            ' tbu works through the shared variables: bou and bot are set just before the call,
+            ' txtwidthcheck works through the shared variables: bou and bot are set just before the call,
             ' and bor and bos are read right after it.
-            Call tbu()
+            Call txtwidthcheck()
             ' At most five remark lines are printed. They sit 3.5 apart, so their offsets run 0 to
             ' 14 and the fixed box height of 16 below just holds them. Lines past the fifth are
             ' dropped.

@@ -22,7 +22,7 @@ Partial Public Class insatu
         '*印刷開始*
         i = 0
         ' From here on, any runtime error jumps to L1. That includes an unhandled error raised
-        ' inside a called routine such as tbu or a ma.ml getter. Whatever was already drawn stays
+        ' inside a called routine such as txtwidthcheck or a ma.ml getter. Whatever was already drawn stays
         ' on the page, and the notice is painted over it. Steps above this line run before the
         ' handler is set, so a failure there goes to the caller instead.
         On Error GoTo L1
@@ -1871,10 +1871,10 @@ L0:
             y = bqx - rect.Height / 2
             aa.DrawString(btv, myFont, Brushes.Black, x, y)
             bou = My.Forms.maincad.Text柱負担補足事項.Text
-            ' bou and bot are set before tbu runs, and bos and bor are read only after it returns.
+            ' bou and bot are set before txtwidthcheck runs, and bos and bor are read only after it returns.
             ' The order of these three steps must stay as it is.
             bot = 90
-            Call tbu()
+            Call txtwidthcheck()
             ' The box below is a fixed 16 units tall, so no more than five remark lines are
             ' printed.
             If bos > 5 Then

@@ -1906,11 +1906,11 @@ Partial Public Class insatu
 
                 bou = maincad.Text詳細柱負担補足事項.Text
                 bot = 90
-                ' tbu() works on bou and bot. The loop below reads its result as bos lines in bor,
+                ' txtwidthcheck() works on bou and bot. The loop below reads its result as bos lines in bor,
                 ' zero-based. Capping bos at 5 matches the fixed box height further down, so lines
                 ' beyond the fifth are never printed. When bos is 0 or less, the For loop runs no
                 ' times and only the heading and an empty box appear.
-                tbu()
+                txtwidthcheck()
                 If bos > 5 Then
                     bos = 5
                 End If

@@ -2219,11 +2219,11 @@ Partial Public Class insatu
             PRN_vert = bqx - sizesiz.Height / 2
             aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
 
-            ' bou and bot are assigned immediately before tbu(), and bos and bor are read
+            ' bou and bot are assigned immediately before txtwidthcheck(), and bos and bor are read
             ' immediately after it, so these three steps must stay together in this order.
             bou = maincad.Text詳細柱負担補足事項.Text
             bot = 90
-            tbu()
+            txtwidthcheck()
             ' At most five lines are printed, because the box below has a fixed height.
             If bos > 5 Then bos = 5
             For i = 1 To bos

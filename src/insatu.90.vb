@@ -412,8 +412,8 @@ Partial Public Class insatu
         bqx = bqx + 18 + 3
         aa.DrawLine(btt, mh.PLeft, bqx, mh.PLeft + 180, bqx)
 
-        ' tbp runs after the header is complete and before any row reads btf or writes the totals.
-        Call tbp()
+        ' 壁倍率合計集計 runs after the header is complete and before any row reads btf or writes the totals.
+        Call 壁倍率合計集計()
 
         '見付、見幅
         bqx = bqx + 3
