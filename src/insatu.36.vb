@@ -45,7 +45,7 @@ Partial Public Class insatu
         Dim words As String = ""
         ' Mid from position 5 drops the first four characters of VERSION.
         words = ml.Λҹ() + Mid(mh.VERSION, 5)
-        ' Val returns 0 for blank or non-numeric text too, so those cases take the KanaTyu prefix.
+        ' Val returns 0 for blank or non-numeric text too, so those cases take the ml.nsp prefix.
         If Val(bsv) = 0 Then
             btv = ml.nsp() + words + VERSIONSUB + ml.mfo()
         Else

@@ -399,8 +399,8 @@ L1:
             If bpn = 1 Then
                 pstr = Format(mh.YukaSyuturyokuData1(pc, 4), ml.neh)
                 If mh.YukaSyuturyokuData1(pc, 9) = 1 Then
-                    ' Rows flagged 1 get ms_Renamed.ΠΣ before the figure here and
-                    ' ms_Renamed.ΠΤ after it below.
+                    ' Rows flagged 1 get ml.ΠΣ before the figure here and
+                    ' ml.ΠΤ after it below.
                     pstr = ml.ΠΣ & pstr
                 End If
             ElseIf bpn = 2 Then
@@ -422,7 +422,7 @@ L1:
             If bpn = 1 Then
                 If mh.YukaSyuturyokuData1(pc, 9) = 1 Then
                     ' The suffix is added after measuring. Right-alignment uses only the
-                    ' prefixed figure, so ms_Renamed.ΠΤ runs past the column's right edge; the
+                    ' prefixed figure, so ml.ΠΤ runs past the column's right edge; the
                     ' same holds for the two other flagged columns below.
                     pstr = pstr & ml.ΠΤ
                 End If
@@ -1245,8 +1245,8 @@ L2:
                 If bpn = 2 Then pstr = ml.lhr
                 If bpn = 3 Then pstr = ml.nzp
                 ' With the flag on, the label is empty when any row is flagged 1; otherwise it
-                ' is the level text plus ms_Renamed.Πα. With the flag off, it is always
-                ' ms_Renamed.Πβ.
+                ' is the level text plus ml.Πα. With the flag off, it is always
+                ' ml.Πβ.
                 If mh.YukamensekiKoryoChk Then
                     ' kyokaiUmu is an Object holding a Boolean, and this compares its value.
                     If kyokaiUmu = True Then
@@ -1369,7 +1369,7 @@ L2:
             If mh.OmomiChk Then
                 If mh.YukamensekiKoryoChk Then
                     ' When KoyauraSakujoMenseki is non-zero, the area cell shows this level's
-                    ' area and TyokuKoyaMenseki of the next level, wrapped in ms_Renamed.lpv,
+                    ' area and TyokuKoyaMenseki of the next level, wrapped in ml.lpv,
                     ' Πζ and lpw. bpn + 1 indexes the next level, so the arrays need an entry
                     ' one past bpn.
                     If mh.KoyauraSakujoMenseki(bpn) = 0 Then
@@ -1911,7 +1911,7 @@ L4:
             g.DrawLine(SPen, mh.PLeft, tenkyokuLimit, mh.PLeft + LW1, tenkyokuLimit)
             tenkyokuLimit = tenkyokuLimit + 3
 
-            ' Grand total row: the label, ms_Renamed.Ππ right-aligned at 64, then the summed
+            ' Grand total row: the label, ml.Ππ right-aligned at 64, then the summed
             ' area at 79 and the summed loads at 125 and 174.
             If mh.OmomiChk Then
                 pstr = ml.Πξ

@@ -2255,7 +2255,7 @@ Partial Public Class insatu
         Exit Sub
 nnn:
 
-        ' The error banner is 72 point, bold and silver, using the font family PrintStrings.Ό
+        ' The error banner is 72 point, bold and silver, using the font family ml.Ό
         ' rather than InsatuFont.
         fontSize = 72
         ff0 = New Drawing.Font(ml.Ό, fontSize, FontStyle.Bold)
