@@ -1,5 +1,9 @@
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
+    Private i1 As String
+    Private bBunbu As Boolean
+    Private PBj As Integer
+    Private PBi As Integer
 
     ''' <summary>
     ''' Draws the wall-quantity summary for floor PBi and direction PBj (1 or 2) onto ｺｳ, starting
@@ -10,6 +14,9 @@ Partial Public Class insatu
     Private Sub 壁量集計ç(ByVal ｺｳ As Graphics)
 
         Dim p0 As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
+        Dim PMEi As Single
+        Dim PMEj As Single
+        Dim PMEk As Single
 
         Dim PF9 As Single = 9
         Dim PFont As Font = New Font(mh.InsatuFont, PF9, FontStyle.Regular)

@@ -2,6 +2,9 @@ Partial Public Class insatu
     Inherits System.Windows.Forms.Form
     Private Sub 特殊壁仕様描画(ByVal e As Graphics)
         Dim Line1, pen1 As System.Drawing.Pen
+        Dim LLmoji As String
+        Dim saedX As Single
+        Dim saedY As Single
         Dim Line2 As System.Drawing.SolidBrush
         Dim FontObj As Font
         Dim FontSize As Single

@@ -2,10 +2,16 @@ Imports System.Drawing.Drawing2D
 Imports System.Drawing.Printing
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
+    Private BBB As Integer
+    Private Sizeyoko As Single
+    Private Sizetuc As Single
+    Private SizeLast As Single
 
     Private Sub N値計算描画(oG6 As Graphics)
 
         Dim F5() As Single
+        Dim bpq As String, bpo, bpp, bpr As Single
+        Dim BH As Single
         Dim CHKFont As Font, CHKc As Integer, K3 As Integer, LineNo As Integer
         Dim CHK断面1 As Integer, CHK断面2 As Integer
         Dim preY1 As Single, SizeMojiOrg As Single

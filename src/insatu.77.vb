@@ -2,6 +2,7 @@ Imports Microsoft.VisualBasic.CompilerServices
 
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
+    Private Kaiy As String
 
     ''' <summary>
     ''' Draws one calculation table per storey, j = 1 to Kaidate + 1, and stores the final ratios in
@@ -12,6 +13,10 @@ Partial Public Class insatu
         '地盤面ごとの壁量
 
         Dim objPen As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
+        Dim wk_y As Single
+        Dim wk_x As Single
+        Dim szkb50up As Single
+        Dim szkb1up As Single
         Dim objF As Font
         Dim FSize As Single = 9
         objF = New Font(ma.mh.InsatuFont, FSize, FontStyle.Regular)      'フォント作成
