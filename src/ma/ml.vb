@@ -20,6 +20,18 @@ Namespace Global.ma
         Public Function areaFormat() As String
             Return String.Empty
         End Function
+        Public Function ATACho() As String
+            Return String.Empty
+        End Function
+        Public Function attent14() As String
+            Return String.Empty
+        End Function
+        Public Function attent17() As String
+            Return String.Empty
+        End Function
+        Public Function attent9() As String
+            Return String.Empty
+        End Function
         Public Function Beta階高計算表に前回入力分がある場合は入力済みとなります() As String
             Return String.Empty
         End Function
@@ -27,6 +39,9 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function bnBak() As String
+            Return String.Empty
+        End Function
+        Public Function BottomSectionRate() As String
             Return String.Empty
         End Function
         Public Function BraceName30() As String
@@ -47,10 +62,94 @@ Namespace Global.ma
         Public Function BraceName90Double() As String
             Return String.Empty
         End Function
+        Public Function britcv() As String
+            Return String.Empty
+        End Function
+        Public Function CadMainTitle() As String
+            Return String.Empty
+        End Function
+        Public Function CAPTION_ALL() As String
+            Return String.Empty
+        End Function
+        Public Function CAPTION_ALL1() As String
+            Return String.Empty
+        End Function
+        Public Function cd() As String
+            Return String.Empty
+        End Function
+        Public Function ce() As String
+            Return String.Empty
+        End Function
+        Public Function Check0344() As String
+            Return String.Empty
+        End Function
+        Public Function Check0345() As String
+            Return String.Empty
+        End Function
+        Public Function Check0715() As String
+            Return String.Empty
+        End Function
         Public Function ckmini() As String
             Return String.Empty
         End Function
         Public Function ckmse() As String
+            Return String.Empty
+        End Function
+        Public Function ColumnRate() As String
+            Return String.Empty
+        End Function
+        Public Function ConfirmAttic() As String
+            Return String.Empty
+        End Function
+        Public Function ConfirmBalcony() As String
+            Return String.Empty
+        End Function
+        Public Function ConfirmDeleteWallLines() As String
+            Return String.Empty
+        End Function
+        Public Function ConfirmFloorFinish1() As String
+            Return String.Empty
+        End Function
+        Public Function ConfirmFloorFinish2() As String
+            Return String.Empty
+        End Function
+        Public Function ConfirmInnerWallFinish1() As String
+            Return String.Empty
+        End Function
+        Public Function ConfirmInnerWallFinish2() As String
+            Return String.Empty
+        End Function
+        Public Function ConfirmInnerWallOpening() As String
+            Return String.Empty
+        End Function
+        Public Function ConfirmOuterWallExtra() As String
+            Return String.Empty
+        End Function
+        Public Function ConfirmOuterWallFinish1() As String
+            Return String.Empty
+        End Function
+        Public Function ConfirmOuterWallFinish2() As String
+            Return String.Empty
+        End Function
+        Public Function ConfirmOuterWallFinish3() As String
+            Return String.Empty
+        End Function
+        Public Function ConfirmOuterWallOpening() As String
+            Return String.Empty
+        End Function
+        Public Function ConfirmRoofFinish1() As String
+            Return String.Empty
+        End Function
+        Public Function ConfirmRoofFinish2() As String
+            Return String.Empty
+        End Function
+        Public Function ConfirmRoofFinish3() As String
+            Return String.Empty
+        End Function
+        Public Function ConfirmRoofFinish4() As String
+            Return String.Empty
+        End Function
+        Public Function ConfirmSimpleFoundation() As String
             Return String.Empty
         End Function
         Public Function ConvCROCOLOR7() As String
@@ -95,7 +194,25 @@ Namespace Global.ma
         Public Function DATAYEN() As String
             Return String.Empty
         End Function
+        Public Function Depth() As String
+            Return String.Empty
+        End Function
+        Public Function DF壁率比面積OFF() As String
+            Return String.Empty
+        End Function
+        Public Function DF壁率比面積ON() As String
+            Return String.Empty
+        End Function
+        Public Function DF床面積OFF() As String
+            Return String.Empty
+        End Function
+        Public Function DF床面積ON() As String
+            Return String.Empty
+        End Function
         Public Function div() As String
+            Return String.Empty
+        End Function
+        Public Function EarthquakeMessage() As String
             Return String.Empty
         End Function
         Public Function ErM470() As String
@@ -134,6 +251,45 @@ Namespace Global.ma
         Public Function ErM47C() As String
             Return String.Empty
         End Function
+        Public Function ErrorMessage02() As String
+            Return String.Empty
+        End Function
+        Public Function ErrorMessage05() As String
+            Return String.Empty
+        End Function
+        Public Function ErrorMessage06() As String
+            Return String.Empty
+        End Function
+        Public Function ErrorMessage07() As String
+            Return String.Empty
+        End Function
+        Public Function ErrorMessage08() As String
+            Return String.Empty
+        End Function
+        Public Function ErrorMessage09() As String
+            Return String.Empty
+        End Function
+        Public Function ErrorMessage11() As String
+            Return String.Empty
+        End Function
+        Public Function ErrorMessage13() As String
+            Return String.Empty
+        End Function
+        Public Function ErrorMessage13_2() As String
+            Return String.Empty
+        End Function
+        Public Function ErrorMessage14() As String
+            Return String.Empty
+        End Function
+        Public Function ErrorMessage15() As String
+            Return String.Empty
+        End Function
+        Public Function ErrorMessage17() As String
+            Return String.Empty
+        End Function
+        Public Function ErrorMessage25() As String
+            Return String.Empty
+        End Function
         Public Function ErT530() As String
             Return String.Empty
         End Function
@@ -141,6 +297,12 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function ErT910() As String
+            Return String.Empty
+        End Function
+        Public Function EXCHANGENAME1() As String
+            Return String.Empty
+        End Function
+        Public Function EXCHANGENAME2() As String
             Return String.Empty
         End Function
         Public Function ExcludeLabel() As String
@@ -153,6 +315,24 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function F26() As String
+            Return String.Empty
+        End Function
+        Public Function FieldSeparator() As String
+            Return String.Empty
+        End Function
+        Public Function FILEKAKUCHK() As String
+            Return String.Empty
+        End Function
+        Public Function FILESAVELOCK() As String
+            Return String.Empty
+        End Function
+        Public Function flInputShi() As String
+            Return String.Empty
+        End Function
+        Public Function flSelectSoudan() As String
+            Return String.Empty
+        End Function
+        Public Function FMT() As String
             Return String.Empty
         End Function
         Public Function Font() As String
@@ -171,6 +351,114 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function FontName3() As String
+            Return String.Empty
+        End Function
+        Public Function FORMAT_kN() As String
+            Return String.Empty
+        End Function
+        Public Function FORMAT_kN_m2() As String
+            Return String.Empty
+        End Function
+        Public Function FOZONMOJI() As String
+            Return String.Empty
+        End Function
+        Public Function FOZONMOJI2() As String
+            Return String.Empty
+        End Function
+        Public Function get_1() As String
+            Return String.Empty
+        End Function
+        Public Function get_2() As String
+            Return String.Empty
+        End Function
+        Public Function get_3() As String
+            Return String.Empty
+        End Function
+        Public Function get_fomat() As String
+            Return String.Empty
+        End Function
+        Public Function get_ichi() As String
+            Return String.Empty
+        End Function
+        Public Function get_ichibu() As String
+            Return String.Empty
+        End Function
+        Public Function get_info() As String
+            Return String.Empty
+        End Function
+        Public Function get_insatuho() As String
+            Return String.Empty
+        End Function
+        Public Function get_insatuhojika() As String
+            Return String.Empty
+        End Function
+        Public Function get_kabeeyh() As String
+            Return String.Empty
+        End Function
+        Public Function get_khoka4() As String
+            Return String.Empty
+        End Function
+        Public Function get_kkho4() As String
+            Return String.Empty
+        End Function
+        Public Function get_mada() As String
+            Return String.Empty
+        End Function
+        Public Function get_mincho() As String
+            Return String.Empty
+        End Function
+        Public Function get_nasi() As String
+            Return String.Empty
+        End Function
+        Public Function get_note() As String
+            Return String.Empty
+        End Function
+        Public Function get_sinndan() As String
+            Return String.Empty
+        End Function
+        Public Function get_syuturyoku() As String
+            Return String.Empty
+        End Function
+        Public Function get_tokusyukabe() As String
+            Return String.Empty
+        End Function
+        Public Function get_toolstripitem() As String
+            Return String.Empty
+        End Function
+        Public Function get_toolstripname() As String
+            Return String.Empty
+        End Function
+        Public Function get_topgothic() As String
+            Return String.Empty
+        End Function
+        Public Function get_水1() As String
+            Return String.Empty
+        End Function
+        Public Function get_水2() As String
+            Return String.Empty
+        End Function
+        Public Function get_水3() As String
+            Return String.Empty
+        End Function
+        Public Function get_直下率説明() As String
+            Return String.Empty
+        End Function
+        Public Function get_Ｋ2_印刷が異常中かもしれません() As String
+            Return String.Empty
+        End Function
+        Public Function get_Ｋ2_印刷データがありません() As String
+            Return String.Empty
+        End Function
+        Public Function get_Ｘ1階耐力壁量不足します() As String
+            Return String.Empty
+        End Function
+        Public Function get_Ｘ2階耐力壁量不足します() As String
+            Return String.Empty
+        End Function
+        Public Function get_Ｙ1階耐力壁量不足します() As String
+            Return String.Empty
+        End Function
+        Public Function get_Ｙ2階耐力壁量不足します() As String
             Return String.Empty
         End Function
         Public Function GetFontName() As String
@@ -236,6 +524,21 @@ Namespace Global.ma
         Public Function HanteiMoji() As String
             Return String.Empty
         End Function
+        Public Function HasiraK0() As String
+            Return String.Empty
+        End Function
+        Public Function HeimenMark() As String
+            Return String.Empty
+        End Function
+        Public Function HENKO() As String
+            Return String.Empty
+        End Function
+        Public Function HENKO_KABE() As String
+            Return String.Empty
+        End Function
+        Public Function HENKOROOT() As String
+            Return String.Empty
+        End Function
         Public Function HosoKabe24() As String
             Return String.Empty
         End Function
@@ -252,6 +555,57 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function hunokh() As String
+            Return String.Empty
+        End Function
+        Public Function iekazuvbcrlfvbcrlf() As String
+            Return String.Empty
+        End Function
+        Public Function InfoCaption() As String
+            Return String.Empty
+        End Function
+        Public Function ini_oomessage() As String
+            Return String.Empty
+        End Function
+        Public Function INIFILE() As String
+            Return String.Empty
+        End Function
+        Public Function ishiki0() As String
+            Return String.Empty
+        End Function
+        Public Function ishiki1_1() As String
+            Return String.Empty
+        End Function
+        Public Function ishiki1_2() As String
+            Return String.Empty
+        End Function
+        Public Function ishiki2_1() As String
+            Return String.Empty
+        End Function
+        Public Function ishiki2_2() As String
+            Return String.Empty
+        End Function
+        Public Function ishiki2_3() As String
+            Return String.Empty
+        End Function
+        Public Function ishiki2_4() As String
+            Return String.Empty
+        End Function
+        Public Function ishiki3_1() As String
+            Return String.Empty
+        End Function
+        Public Function ishiki3_2() As String
+            Return String.Empty
+        End Function
+        Public Function ishiki3_3() As String
+            Return String.Empty
+        End Function
+        Public Function ishiki3_4() As String
+            Return String.Empty
+        End Function
+        Public Function ishiki4_1() As String
+            Return String.Empty
+        End Function
+        Public Function ishiki4_2() As String
             Return String.Empty
         End Function
         Public Function ja1() As String
@@ -291,6 +645,33 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function K_TUKARITU() As String
+            Return String.Empty
+        End Function
+        Public Function kaabeshiyou() As String
+            Return String.Empty
+        End Function
+        Public Function KabeColorRemarks() As String
+            Return String.Empty
+        End Function
+        Public Function KabeDirections() As String
+            Return String.Empty
+        End Function
+        Public Function KabeForm1() As String
+            Return String.Empty
+        End Function
+        Public Function kabeshiyou1() As String
+            Return String.Empty
+        End Function
+        Public Function kabeshiyou2() As String
+            Return String.Empty
+        End Function
+        Public Function kabeshiyou3() As String
+            Return String.Empty
+        End Function
+        Public Function kabeshiyou4() As String
+            Return String.Empty
+        End Function
+        Public Function kabeshiyou5() As String
             Return String.Empty
         End Function
         Public Function Kaminama() As String
@@ -449,6 +830,9 @@ Namespace Global.ma
         Public Function kih() As String
             Return String.Empty
         End Function
+        Public Function KIHONMAGVIEW() As String
+            Return String.Empty
+        End Function
         Public Function kii() As String
             Return String.Empty
         End Function
@@ -456,6 +840,66 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function kik() As String
+            Return String.Empty
+        End Function
+        Public Function KikakuHD() As String
+            Return String.Empty
+        End Function
+        Public Function KikakuHde() As String
+            Return String.Empty
+        End Function
+        Public Function KikakuHdeNamiKita() As String
+            Return String.Empty
+        End Function
+        Public Function KikakuHdeNamiSitu() As String
+            Return String.Empty
+        End Function
+        Public Function KikakuHdeNamiSo() As String
+            Return String.Empty
+        End Function
+        Public Function KikakuHDNamiKita() As String
+            Return String.Empty
+        End Function
+        Public Function KikakuHDNamiSitu() As String
+            Return String.Empty
+        End Function
+        Public Function KikakuHDNamiSo() As String
+            Return String.Empty
+        End Function
+        Public Function KikakuIze() As String
+            Return String.Empty
+        End Function
+        Public Function KikakuIzeNamiKita() As String
+            Return String.Empty
+        End Function
+        Public Function KikakuIzeNamiSitu() As String
+            Return String.Empty
+        End Function
+        Public Function KikakuIzeNamiSo() As String
+            Return String.Empty
+        End Function
+        Public Function KikakuSDH() As String
+            Return String.Empty
+        End Function
+        Public Function KikakuSDHNamiKita() As String
+            Return String.Empty
+        End Function
+        Public Function KikakuSDHNamiSitu() As String
+            Return String.Empty
+        End Function
+        Public Function KikakuSDHNamiSo() As String
+            Return String.Empty
+        End Function
+        Public Function KikakuW() As String
+            Return String.Empty
+        End Function
+        Public Function KikakuWNamiKita() As String
+            Return String.Empty
+        End Function
+        Public Function KikakuWNamiSitu() As String
+            Return String.Empty
+        End Function
+        Public Function KikakuWNamiSo() As String
             Return String.Empty
         End Function
         Public Function kil() As String
@@ -833,6 +1277,12 @@ Namespace Global.ma
         Public Function koz() As String
             Return String.Empty
         End Function
+        Public Function kp23() As String
+            Return String.Empty
+        End Function
+        Public Function kp24() As String
+            Return String.Empty
+        End Function
         Public Function kpc() As String
             Return String.Empty
         End Function
@@ -885,6 +1335,9 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function ksq() As String
+            Return String.Empty
+        End Function
+        Public Function Kt5Setteikoumoku7() As String
             Return String.Empty
         End Function
         Public Function kt_jyoutan() As String
@@ -1370,6 +1823,9 @@ Namespace Global.ma
         Public Function LOCALFLENAME() As String
             Return String.Empty
         End Function
+        Public Function Location() As String
+            Return String.Empty
+        End Function
         Public Function lod() As String
             Return String.Empty
         End Function
@@ -1635,6 +2091,12 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function ltr() As String
+            Return String.Empty
+        End Function
+        Public Function lub() As String
+            Return String.Empty
+        End Function
+        Public Function lug() As String
             Return String.Empty
         End Function
         Public Function lun() As String
@@ -2021,6 +2483,12 @@ Namespace Global.ma
         Public Function lzz() As String
             Return String.Empty
         End Function
+        Public Function M21ExchangeName() As String
+            Return String.Empty
+        End Function
+        Public Function M21FONT() As String
+            Return String.Empty
+        End Function
         Public Function maa() As String
             Return String.Empty
         End Function
@@ -2078,10 +2546,28 @@ Namespace Global.ma
         Public Function MarkText() As String
             Return String.Empty
         End Function
+        Public Function MARUMOJI1() As String
+            Return String.Empty
+        End Function
+        Public Function MARUMOJI2() As String
+            Return String.Empty
+        End Function
+        Public Function MARUMOJI3() As String
+            Return String.Empty
+        End Function
+        Public Function MARUMOJI4() As String
+            Return String.Empty
+        End Function
         Public Function mas() As String
             Return String.Empty
         End Function
         Public Function mat() As String
+            Return String.Empty
+        End Function
+        Public Function MathFloor1() As String
+            Return String.Empty
+        End Function
+        Public Function MathFloor2() As String
             Return String.Empty
         End Function
         Public Function mau() As String
@@ -2222,6 +2708,9 @@ Namespace Global.ma
         Public Function MessageTitle() As String
             Return String.Empty
         End Function
+        Public Function METHOD_NAME() As String
+            Return String.Empty
+        End Function
         Public Function mfj() As String
             Return String.Empty
         End Function
@@ -2229,6 +2718,27 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function mfq() As String
+            Return String.Empty
+        End Function
+        Public Function mg() As String
+            Return String.Empty
+        End Function
+        Public Function mga08() As String
+            Return String.Empty
+        End Function
+        Public Function mga13() As String
+            Return String.Empty
+        End Function
+        Public Function mga13B() As String
+            Return String.Empty
+        End Function
+        Public Function mga14() As String
+            Return String.Empty
+        End Function
+        Public Function mga15() As String
+            Return String.Empty
+        End Function
+        Public Function Mid2() As String
             Return String.Empty
         End Function
         Public Function mih() As String
@@ -2253,6 +2763,9 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function mis() As String
+            Return String.Empty
+        End Function
+        Public Function MISSINGDIR() As String
             Return String.Empty
         End Function
         Public Function mit() As String
@@ -2681,6 +3194,33 @@ Namespace Global.ma
         Public Function moj() As String
             Return String.Empty
         End Function
+        Public Function mojiAngle3() As String
+            Return String.Empty
+        End Function
+        Public Function mojiCodeEND() As String
+            Return String.Empty
+        End Function
+        Public Function mojiHeight1() As String
+            Return String.Empty
+        End Function
+        Public Function mojiHeight2() As String
+            Return String.Empty
+        End Function
+        Public Function mojiHeight3() As String
+            Return String.Empty
+        End Function
+        Public Function mojiLayer3() As String
+            Return String.Empty
+        End Function
+        Public Function mojiPoint2() As String
+            Return String.Empty
+        End Function
+        Public Function mojiTenkai2() As String
+            Return String.Empty
+        End Function
+        Public Function mojiText2() As String
+            Return String.Empty
+        End Function
         Public Function mok() As String
             Return String.Empty
         End Function
@@ -2972,6 +3512,18 @@ Namespace Global.ma
         Public Function msc() As String
             Return String.Empty
         End Function
+        Public Function msc26() As String
+            Return String.Empty
+        End Function
+        Public Function msc27() As String
+            Return String.Empty
+        End Function
+        Public Function msc34() As String
+            Return String.Empty
+        End Function
+        Public Function msc90a() As String
+            Return String.Empty
+        End Function
         Public Function msd() As String
             Return String.Empty
         End Function
@@ -2984,6 +3536,48 @@ Namespace Global.ma
         Public Function msg() As String
             Return String.Empty
         End Function
+        Public Function Msg0021() As String
+            Return String.Empty
+        End Function
+        Public Function msg01() As String
+            Return String.Empty
+        End Function
+        Public Function Msg0107() As String
+            Return String.Empty
+        End Function
+        Public Function Msg0265() As String
+            Return String.Empty
+        End Function
+        Public Function Msg0266() As String
+            Return String.Empty
+        End Function
+        Public Function Msg0327() As String
+            Return String.Empty
+        End Function
+        Public Function Msg0328() As String
+            Return String.Empty
+        End Function
+        Public Function Msg0329() As String
+            Return String.Empty
+        End Function
+        Public Function Msg0330() As String
+            Return String.Empty
+        End Function
+        Public Function msg05() As String
+            Return String.Empty
+        End Function
+        Public Function Msg075() As String
+            Return String.Empty
+        End Function
+        Public Function Msg076() As String
+            Return String.Empty
+        End Function
+        Public Function Msg089() As String
+            Return String.Empty
+        End Function
+        Public Function msg10() As String
+            Return String.Empty
+        End Function
         Public Function MSG101() As String
             Return String.Empty
         End Function
@@ -2993,10 +3587,22 @@ Namespace Global.ma
         Public Function MSG103() As String
             Return String.Empty
         End Function
-        Public Function MSG104() As String
+        Public Function msg104() As String
             Return String.Empty
         End Function
         Public Function MSG105() As String
+            Return String.Empty
+        End Function
+        Public Function msg107() As String
+            Return String.Empty
+        End Function
+        Public Function msg114() As String
+            Return String.Empty
+        End Function
+        Public Function msg115() As String
+            Return String.Empty
+        End Function
+        Public Function msg116() As String
             Return String.Empty
         End Function
         Public Function MSG147() As String
@@ -3006,6 +3612,78 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function MSG158() As String
+            Return String.Empty
+        End Function
+        Public Function msg17A() As String
+            Return String.Empty
+        End Function
+        Public Function msg17B() As String
+            Return String.Empty
+        End Function
+        Public Function msg17C() As String
+            Return String.Empty
+        End Function
+        Public Function msg17D() As String
+            Return String.Empty
+        End Function
+        Public Function msg17E() As String
+            Return String.Empty
+        End Function
+        Public Function msg17F() As String
+            Return String.Empty
+        End Function
+        Public Function msg17G() As String
+            Return String.Empty
+        End Function
+        Public Function msg17H() As String
+            Return String.Empty
+        End Function
+        Public Function msg17I() As String
+            Return String.Empty
+        End Function
+        Public Function msg17J() As String
+            Return String.Empty
+        End Function
+        Public Function msg17K() As String
+            Return String.Empty
+        End Function
+        Public Function msg2() As String
+            Return String.Empty
+        End Function
+        Public Function Msg2000() As String
+            Return String.Empty
+        End Function
+        Public Function Msg2001() As String
+            Return String.Empty
+        End Function
+        Public Function Msg2002() As String
+            Return String.Empty
+        End Function
+        Public Function Msg2003() As String
+            Return String.Empty
+        End Function
+        Public Function MSG25() As String
+            Return String.Empty
+        End Function
+        Public Function MSG501() As String
+            Return String.Empty
+        End Function
+        Public Function MSG502() As String
+            Return String.Empty
+        End Function
+        Public Function MSG503() As String
+            Return String.Empty
+        End Function
+        Public Function MSG504() As String
+            Return String.Empty
+        End Function
+        Public Function MSG505() As String
+            Return String.Empty
+        End Function
+        Public Function MSG506() As String
+            Return String.Empty
+        End Function
+        Public Function MSG99() As String
             Return String.Empty
         End Function
         Public Function Msg_109() As String
@@ -3356,6 +4034,36 @@ Namespace Global.ma
         Public Function Msg水平荷重未計算() As String
             Return String.Empty
         End Function
+        Public Function MSG簡易重量１() As String
+            Return String.Empty
+        End Function
+        Public Function MSG簡易重量１１() As String
+            Return String.Empty
+        End Function
+        Public Function MSG簡易重量１２() As String
+            Return String.Empty
+        End Function
+        Public Function MSG簡易重量１３() As String
+            Return String.Empty
+        End Function
+        Public Function MSG簡易重量１４() As String
+            Return String.Empty
+        End Function
+        Public Function MSG簡易重量１５() As String
+            Return String.Empty
+        End Function
+        Public Function MSG簡易重量１６() As String
+            Return String.Empty
+        End Function
+        Public Function MSG簡易重量２() As String
+            Return String.Empty
+        End Function
+        Public Function MSG簡易重量３() As String
+            Return String.Empty
+        End Function
+        Public Function MSG簡易重量４() As String
+            Return String.Empty
+        End Function
         Public Function Msg複写確認() As String
             Return String.Empty
         End Function
@@ -3375,6 +4083,15 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function msm() As String
+            Return String.Empty
+        End Function
+        Public Function msm65() As String
+            Return String.Empty
+        End Function
+        Public Function msm68() As String
+            Return String.Empty
+        End Function
+        Public Function msm69() As String
             Return String.Empty
         End Function
         Public Function msn() As String
@@ -3938,6 +4655,9 @@ Namespace Global.ma
         Public Function nas() As String
             Return String.Empty
         End Function
+        Public Function nasi4() As String
+            Return String.Empty
+        End Function
         Public Function nat() As String
             Return String.Empty
         End Function
@@ -4212,6 +4932,12 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function net() As String
+            Return String.Empty
+        End Function
+        Public Function NETWORKLOCK() As String
+            Return String.Empty
+        End Function
+        Public Function NETWORKROCK() As String
             Return String.Empty
         End Function
         Public Function neu() As String
@@ -4886,6 +5612,9 @@ Namespace Global.ma
         Public Function now() As String
             Return String.Empty
         End Function
+        Public Function NoWallLinesMessage() As String
+            Return String.Empty
+        End Function
         Public Function nox() As String
             Return String.Empty
         End Function
@@ -5471,6 +6200,9 @@ Namespace Global.ma
         Public Function nzl() As String
             Return String.Empty
         End Function
+        Public Function nzp() As String
+            Return String.Empty
+        End Function
         Public Function oae() As String
             Return String.Empty
         End Function
@@ -5526,6 +6258,18 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function obp() As String
+            Return String.Empty
+        End Function
+        Public Function obq() As String
+            Return String.Empty
+        End Function
+        Public Function obr() As String
+            Return String.Empty
+        End Function
+        Public Function obs() As String
+            Return String.Empty
+        End Function
+        Public Function obt() As String
             Return String.Empty
         End Function
         Public Function obu() As String
@@ -5706,6 +6450,15 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function oej() As String
+            Return String.Empty
+        End Function
+        Public Function oek() As String
+            Return String.Empty
+        End Function
+        Public Function oel() As String
+            Return String.Empty
+        End Function
+        Public Function oem() As String
             Return String.Empty
         End Function
         Public Function oen() As String
@@ -6296,6 +7049,18 @@ Namespace Global.ma
         Public Function omx() As String
             Return String.Empty
         End Function
+        Public Function omy() As String
+            Return String.Empty
+        End Function
+        Public Function omz() As String
+            Return String.Empty
+        End Function
+        Public Function ona() As String
+            Return String.Empty
+        End Function
+        Public Function onb() As String
+            Return String.Empty
+        End Function
         Public Function onc() As String
             Return String.Empty
         End Function
@@ -6305,10 +7070,25 @@ Namespace Global.ma
         Public Function one() As String
             Return String.Empty
         End Function
+        Public Function onf() As String
+            Return String.Empty
+        End Function
+        Public Function ong() As String
+            Return String.Empty
+        End Function
+        Public Function onh() As String
+            Return String.Empty
+        End Function
         Public Function oni() As String
             Return String.Empty
         End Function
+        Public Function onj() As String
+            Return String.Empty
+        End Function
         Public Function onk() As String
+            Return String.Empty
+        End Function
+        Public Function onl() As String
             Return String.Empty
         End Function
         Public Function onm() As String
@@ -6375,6 +7155,12 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function ooh() As String
+            Return String.Empty
+        End Function
+        Public Function ooi() As String
+            Return String.Empty
+        End Function
+        Public Function ook() As String
             Return String.Empty
         End Function
         Public Function ool() As String
@@ -7091,6 +7877,9 @@ Namespace Global.ma
         Public Function ozq() As String
             Return String.Empty
         End Function
+        Public Function ozr() As String
+            Return String.Empty
+        End Function
         Public Function ozs() As String
             Return String.Empty
         End Function
@@ -7122,6 +7911,15 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function pan() As String
+            Return String.Empty
+        End Function
+        Public Function Panel壁倍率1_Click_22() As String
+            Return String.Empty
+        End Function
+        Public Function Panel壁倍率1_Click_23() As String
+            Return String.Empty
+        End Function
+        Public Function Panel壁倍率1_Click_3() As String
             Return String.Empty
         End Function
         Public Function pap() As String
@@ -7260,6 +8058,9 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function pci() As String
+            Return String.Empty
+        End Function
+        Public Function PCINFO() As String
             Return String.Empty
         End Function
         Public Function pcj() As String
@@ -7649,6 +8450,9 @@ Namespace Global.ma
         Public Function pin() As String
             Return String.Empty
         End Function
+        Public Function piq() As String
+            Return String.Empty
+        End Function
         Public Function pir() As String
             Return String.Empty
         End Function
@@ -7677,6 +8481,42 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function pja() As String
+            Return String.Empty
+        End Function
+        Public Function pjb() As String
+            Return String.Empty
+        End Function
+        Public Function pjc() As String
+            Return String.Empty
+        End Function
+        Public Function pjd() As String
+            Return String.Empty
+        End Function
+        Public Function pje() As String
+            Return String.Empty
+        End Function
+        Public Function pjf() As String
+            Return String.Empty
+        End Function
+        Public Function pjg() As String
+            Return String.Empty
+        End Function
+        Public Function pjh() As String
+            Return String.Empty
+        End Function
+        Public Function pji() As String
+            Return String.Empty
+        End Function
+        Public Function pjj() As String
+            Return String.Empty
+        End Function
+        Public Function pjk() As String
+            Return String.Empty
+        End Function
+        Public Function pjl() As String
+            Return String.Empty
+        End Function
+        Public Function pjm() As String
             Return String.Empty
         End Function
         Public Function pjn() As String
@@ -7874,6 +8714,33 @@ Namespace Global.ma
         Public Function plz() As String
             Return String.Empty
         End Function
+        Public Function pm43() As String
+            Return String.Empty
+        End Function
+        Public Function pm44() As String
+            Return String.Empty
+        End Function
+        Public Function pm45() As String
+            Return String.Empty
+        End Function
+        Public Function pm46() As String
+            Return String.Empty
+        End Function
+        Public Function pm47() As String
+            Return String.Empty
+        End Function
+        Public Function pm48() As String
+            Return String.Empty
+        End Function
+        Public Function pm49() As String
+            Return String.Empty
+        End Function
+        Public Function pm50() As String
+            Return String.Empty
+        End Function
+        Public Function pm84() As String
+            Return String.Empty
+        End Function
         Public Function pma() As String
             Return String.Empty
         End Function
@@ -7950,6 +8817,9 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function pmz() As String
+            Return String.Empty
+        End Function
+        Public Function pn() As String
             Return String.Empty
         End Function
         Public Function pna() As String
@@ -8303,6 +9173,9 @@ Namespace Global.ma
         Public Function prk() As String
             Return String.Empty
         End Function
+        Public Function puo() As String
+            Return String.Empty
+        End Function
         Public Function p繰り返さない() As String
             Return String.Empty
         End Function
@@ -8310,6 +9183,27 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function qhi() As String
+            Return String.Empty
+        End Function
+        Public Function qhy59() As String
+            Return String.Empty
+        End Function
+        Public Function qhz0() As String
+            Return String.Empty
+        End Function
+        Public Function qhz1() As String
+            Return String.Empty
+        End Function
+        Public Function qhz2() As String
+            Return String.Empty
+        End Function
+        Public Function qhz_() As String
+            Return String.Empty
+        End Function
+        Public Function qiw() As String
+            Return String.Empty
+        End Function
+        Public Function qiw2() As String
             Return String.Empty
         End Function
         Public Function qpy() As String
@@ -8325,6 +9219,111 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function qqw() As String
+            Return String.Empty
+        End Function
+        Public Function qyc() As String
+            Return String.Empty
+        End Function
+        Public Function qyf() As String
+            Return String.Empty
+        End Function
+        Public Function qyi() As String
+            Return String.Empty
+        End Function
+        Public Function r354() As String
+            Return String.Empty
+        End Function
+        Public Function r355() As String
+            Return String.Empty
+        End Function
+        Public Function r357() As String
+            Return String.Empty
+        End Function
+        Public Function r358() As String
+            Return String.Empty
+        End Function
+        Public Function r359() As String
+            Return String.Empty
+        End Function
+        Public Function r360() As String
+            Return String.Empty
+        End Function
+        Public Function r361() As String
+            Return String.Empty
+        End Function
+        Public Function r362() As String
+            Return String.Empty
+        End Function
+        Public Function r363() As String
+            Return String.Empty
+        End Function
+        Public Function r364() As String
+            Return String.Empty
+        End Function
+        Public Function r365() As String
+            Return String.Empty
+        End Function
+        Public Function r366() As String
+            Return String.Empty
+        End Function
+        Public Function r368() As String
+            Return String.Empty
+        End Function
+        Public Function r370() As String
+            Return String.Empty
+        End Function
+        Public Function r373() As String
+            Return String.Empty
+        End Function
+        Public Function r380() As String
+            Return String.Empty
+        End Function
+        Public Function r381() As String
+            Return String.Empty
+        End Function
+        Public Function r388() As String
+            Return String.Empty
+        End Function
+        Public Function r501() As String
+            Return String.Empty
+        End Function
+        Public Function r502() As String
+            Return String.Empty
+        End Function
+        Public Function REPPO1FONT() As String
+            Return String.Empty
+        End Function
+        Public Function REPPOExchangeName() As String
+            Return String.Empty
+        End Function
+        Public Function REPPOExchangeName10() As String
+            Return String.Empty
+        End Function
+        Public Function REPPOExchangeName2() As String
+            Return String.Empty
+        End Function
+        Public Function REPPOExchangeName3() As String
+            Return String.Empty
+        End Function
+        Public Function REPPOExchangeName4() As String
+            Return String.Empty
+        End Function
+        Public Function REPPOExchangeName5() As String
+            Return String.Empty
+        End Function
+        Public Function REPPOExchangeName6() As String
+            Return String.Empty
+        End Function
+        Public Function REPPOExchangeName7() As String
+            Return String.Empty
+        End Function
+        Public Function REPPOExchangeName8() As String
+            Return String.Empty
+        End Function
+        Public Function REPPOExchangeName9() As String
+            Return String.Empty
+        End Function
+        Public Function REPPOKOMEA() As String
             Return String.Empty
         End Function
         Public Function rom() As String
@@ -8345,10 +9344,46 @@ Namespace Global.ma
         Public Function rvo() As String
             Return String.Empty
         End Function
+        Public Function SAIKOSITUMEI() As String
+            Return String.Empty
+        End Function
+        Public Function SAISHINGENKAI() As String
+            Return String.Empty
+        End Function
         Public Function SakujoKigou() As String
             Return String.Empty
         End Function
+        Public Function scalecode() As String
+            Return String.Empty
+        End Function
+        Public Function SCREENHELPBUTTON1() As String
+            Return String.Empty
+        End Function
+        Public Function SCREENHELPBUTTON2() As String
+            Return String.Empty
+        End Function
+        Public Function SEB_MSG88() As String
+            Return String.Empty
+        End Function
+        Public Function SEB_MSG89() As String
+            Return String.Empty
+        End Function
+        Public Function SEB_MSG90() As String
+            Return String.Empty
+        End Function
+        Public Function SEB_MSG95() As String
+            Return String.Empty
+        End Function
+        Public Function SEB_MSG96() As String
+            Return String.Empty
+        End Function
         Public Function Separator() As String
+            Return String.Empty
+        End Function
+        Public Function sErrmsg() As String
+            Return String.Empty
+        End Function
+        Public Function ShikakuB() As String
             Return String.Empty
         End Function
         Public Function shn() As String
@@ -8729,6 +9764,18 @@ Namespace Global.ma
         Public Function str() As String
             Return String.Empty
         End Function
+        Public Function strAppname() As String
+            Return String.Empty
+        End Function
+        Public Function StrHashiraIchibu() As String
+            Return String.Empty
+        End Function
+        Public Function StrHashiraSubete() As String
+            Return String.Empty
+        End Function
+        Public Function strHeavyRoofKey() As String
+            Return String.Empty
+        End Function
         Public Function Strings_Low() As String
             Return String.Empty
         End Function
@@ -8739,6 +9786,9 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function Strings_Up() As String
+            Return String.Empty
+        End Function
+        Public Function strRateFormat() As String
             Return String.Empty
         End Function
         Public Function sts() As String
@@ -8807,6 +9857,9 @@ Namespace Global.ma
         Public Function sup() As String
             Return String.Empty
         End Function
+        Public Function SUPERBUNPU() As String
+            Return String.Empty
+        End Function
         Public Function suq() As String
             Return String.Empty
         End Function
@@ -8816,7 +9869,16 @@ Namespace Global.ma
         Public Function suv() As String
             Return String.Empty
         End Function
+        Public Function SyokaiFont() As String
+            Return String.Empty
+        End Function
         Public Function tateFontName() As String
+            Return String.Empty
+        End Function
+        Public Function TATEMONO() As String
+            Return String.Empty
+        End Function
+        Public Function TDB() As String
             Return String.Empty
         End Function
         Public Function TENJ_e() As String
@@ -8837,10 +9899,52 @@ Namespace Global.ma
         Public Function TENJ_Y() As String
             Return String.Empty
         End Function
+        Public Function TESTVER() As String
+            Return String.Empty
+        End Function
         Public Function Text1() As String
             Return String.Empty
         End Function
+        Public Function Text10() As String
+            Return String.Empty
+        End Function
+        Public Function Text3() As String
+            Return String.Empty
+        End Function
+        Public Function Text4() As String
+            Return String.Empty
+        End Function
+        Public Function Text5() As String
+            Return String.Empty
+        End Function
+        Public Function Text7() As String
+            Return String.Empty
+        End Function
+        Public Function Text8() As String
+            Return String.Empty
+        End Function
+        Public Function Text9() As String
+            Return String.Empty
+        End Function
+        Public Function Textb3() As String
+            Return String.Empty
+        End Function
+        Public Function Time行() As String
+            Return String.Empty
+        End Function
+        Public Function TITLE() As String
+            Return String.Empty
+        End Function
+        Public Function TITLEKEY() As String
+            Return String.Empty
+        End Function
         Public Function tmpConvCROTYPEtuyp0() As String
+            Return String.Empty
+        End Function
+        Public Function TOKUTEIBAI2() As String
+            Return String.Empty
+        End Function
+        Public Function TopSectionRate() As String
             Return String.Empty
         End Function
         Public Function tpw() As String
@@ -8915,6 +10019,12 @@ Namespace Global.ma
         Public Function tri() As String
             Return String.Empty
         End Function
+        Public Function Trimer() As String
+            Return String.Empty
+        End Function
+        Public Function TrimerWarning() As String
+            Return String.Empty
+        End Function
         Public Function trj() As String
             Return String.Empty
         End Function
@@ -8964,6 +10074,129 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function ttz() As String
+            Return String.Empty
+        End Function
+        Public Function TutinuriMsg() As String
+            Return String.Empty
+        End Function
+        Public Function TutinuriMsg2() As String
+            Return String.Empty
+        End Function
+        Public Function ue21() As String
+            Return String.Empty
+        End Function
+        Public Function ue45() As String
+            Return String.Empty
+        End Function
+        Public Function ue46() As String
+            Return String.Empty
+        End Function
+        Public Function ue47() As String
+            Return String.Empty
+        End Function
+        Public Function ue48() As String
+            Return String.Empty
+        End Function
+        Public Function ue49() As String
+            Return String.Empty
+        End Function
+        Public Function ue55() As String
+            Return String.Empty
+        End Function
+        Public Function ue58() As String
+            Return String.Empty
+        End Function
+        Public Function ue65() As String
+            Return String.Empty
+        End Function
+        Public Function ue81() As String
+            Return String.Empty
+        End Function
+        Public Function ue85() As String
+            Return String.Empty
+        End Function
+        Public Function ue86() As String
+            Return String.Empty
+        End Function
+        Public Function ue89() As String
+            Return String.Empty
+        End Function
+        Public Function ue_() As String
+            Return String.Empty
+        End Function
+        Public Function ueB() As String
+            Return String.Empty
+        End Function
+        Public Function ueh() As String
+            Return String.Empty
+        End Function
+        Public Function ueq() As String
+            Return String.Empty
+        End Function
+        Public Function ueR() As String
+            Return String.Empty
+        End Function
+        Public Function ueu() As String
+            Return String.Empty
+        End Function
+        Public Function uew() As String
+            Return String.Empty
+        End Function
+        Public Function uex() As String
+            Return String.Empty
+        End Function
+        Public Function uey() As String
+            Return String.Empty
+        End Function
+        Public Function ur3() As String
+            Return String.Empty
+        End Function
+        Public Function ur5() As String
+            Return String.Empty
+        End Function
+        Public Function VERSIONNAME() As String
+            Return String.Empty
+        End Function
+        Public Function VERSIONNAMEheimen() As String
+            Return String.Empty
+        End Function
+        Public Function VERSIONNAMEhensyuu() As String
+            Return String.Empty
+        End Function
+        Public Function VERSIONNAMEhigasi() As String
+            Return String.Empty
+        End Function
+        Public Function VERSIONNAMEhokudo() As String
+            Return String.Empty
+        End Function
+        Public Function VERSIONNAMEkouji() As String
+            Return String.Empty
+        End Function
+        Public Function VERSIONNAMEL() As String
+            Return String.Empty
+        End Function
+        Public Function VERSIONNAMEminami() As String
+            Return String.Empty
+        End Function
+        Public Function VERSIONNAMEnishi() As String
+            Return String.Empty
+        End Function
+        Public Function VERSIONNAMER() As String
+            Return String.Empty
+        End Function
+        Public Function VERSIONNAMEsiyou() As String
+            Return String.Empty
+        End Function
+        Public Function VERSIONNAMEtorikumi() As String
+            Return String.Empty
+        End Function
+        Public Function VERSIONNAMEtotal() As String
+            Return String.Empty
+        End Function
+        Public Function VERSIONV7() As String
+            Return String.Empty
+        End Function
+        Public Function VERSIONV7KAI() As String
             Return String.Empty
         End Function
         Public Function W3T_Joken() As String
@@ -9071,13 +10304,85 @@ Namespace Global.ma
         Public Function W4T_TyousetsuJohoDaiq() As String
             Return String.Empty
         End Function
+        Public Function WAIT() As String
+            Return String.Empty
+        End Function
         Public Function WallSpecChangedMessage() As String
+            Return String.Empty
+        End Function
+        Public Function Weight() As String
             Return String.Empty
         End Function
         Public Function XJikuHead() As String
             Return String.Empty
         End Function
         Public Function YJikuHead() As String
+            Return String.Empty
+        End Function
+        Public Function Ymd行() As String
+            Return String.Empty
+        End Function
+        Public Function YMNameBtm() As String
+            Return String.Empty
+        End Function
+        Public Function YOMIKOMIDRIVE() As String
+            Return String.Empty
+        End Function
+        Public Function ZAIKEI_MESSAGE10() As String
+            Return String.Empty
+        End Function
+        Public Function ZAIKEI_MESSAGE11() As String
+            Return String.Empty
+        End Function
+        Public Function ZAIKEI_MESSAGE12() As String
+            Return String.Empty
+        End Function
+        Public Function ZAIKEI_MESSAGE13() As String
+            Return String.Empty
+        End Function
+        Public Function ZAIKEI_MESSAGE16() As String
+            Return String.Empty
+        End Function
+        Public Function ZAIKEI_MESSAGE17() As String
+            Return String.Empty
+        End Function
+        Public Function ZAIKEI_MESSAGE18() As String
+            Return String.Empty
+        End Function
+        Public Function ZAIKEI_MESSAGE19() As String
+            Return String.Empty
+        End Function
+        Public Function ZAIKEI_MESSAGE2() As String
+            Return String.Empty
+        End Function
+        Public Function ZAIKEI_MESSAGE20() As String
+            Return String.Empty
+        End Function
+        Public Function ZAIKEI_MESSAGE22() As String
+            Return String.Empty
+        End Function
+        Public Function ZAIKEI_MESSAGE23() As String
+            Return String.Empty
+        End Function
+        Public Function ZAIKEI_MESSAGE24() As String
+            Return String.Empty
+        End Function
+        Public Function ZAIKEI_MESSAGE25() As String
+            Return String.Empty
+        End Function
+        Public Function ZAIKEI_MESSAGE3() As String
+            Return String.Empty
+        End Function
+        Public Function ZAIKEI_MESSAGE3_1() As String
+            Return String.Empty
+        End Function
+        Public Function ZAIKEI_MESSAGE5() As String
+            Return String.Empty
+        End Function
+        Public Function ZAIKEI_MESSAGE8() As String
+            Return String.Empty
+        End Function
+        Public Function ZAIKEI_MESSAGE9() As String
             Return String.Empty
         End Function
         Public Function zts() As String
@@ -9665,6 +10970,9 @@ Namespace Global.ma
         Public Function Γ() As String
             Return String.Empty
         End Function
+        Public Function ΓΞ() As String
+            Return String.Empty
+        End Function
         Public Function ΓΥ() As String
             Return String.Empty
         End Function
@@ -9675,6 +10983,12 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function ε() As String
+            Return String.Empty
+        End Function
+        Public Function ΕΡ() As String
+            Return String.Empty
+        End Function
+        Public Function ΕΏ() As String
             Return String.Empty
         End Function
         Public Function Εұ() As String
@@ -10436,13 +11750,13 @@ Namespace Global.ma
         Public Function ΞΎ() As String
             Return String.Empty
         End Function
-        Public Function ΞΏ() As String
+        Public Function Ξώ() As String
             Return String.Empty
         End Function
         Public Function Ξа() As String
             Return String.Empty
         End Function
-        Public Function Ξб() As String
+        Public Function ΞБ() As String
             Return String.Empty
         End Function
         Public Function Ξв() As String
@@ -10493,10 +11807,10 @@ Namespace Global.ma
         Public Function ΞС() As String
             Return String.Empty
         End Function
-        Public Function Ξт() As String
+        Public Function ΞТ() As String
             Return String.Empty
         End Function
-        Public Function Ξу() As String
+        Public Function ΞУ() As String
             Return String.Empty
         End Function
         Public Function ΞФ() As String
@@ -10541,16 +11855,16 @@ Namespace Global.ma
         Public Function Ξѓ() As String
             Return String.Empty
         End Function
-        Public Function Ξє() As String
+        Public Function ΞЄ() As String
             Return String.Empty
         End Function
         Public Function ΞЅ() As String
             Return String.Empty
         End Function
-        Public Function Ξі() As String
+        Public Function ΞІ() As String
             Return String.Empty
         End Function
-        Public Function Ξї() As String
+        Public Function ΞЇ() As String
             Return String.Empty
         End Function
         Public Function Ξј() As String
@@ -10922,37 +12236,106 @@ Namespace Global.ma
         Public Function Πΐ() As String
             Return String.Empty
         End Function
-        Public Function ΠΈ() As String
+        Public Function Πά() As String
             Return String.Empty
         End Function
-        Public Function ΠΉ() As String
+        Public Function Πέ() As String
             Return String.Empty
         End Function
-        Public Function ΠΊ() As String
+        Public Function Πή() As String
             Return String.Empty
         End Function
-        Public Function ΠΑ() As String
+        Public Function Πί() As String
             Return String.Empty
         End Function
-        Public Function ΠΒ() As String
+        Public Function Πΰ() As String
+            Return String.Empty
+        End Function
+        Public Function Πα() As String
+            Return String.Empty
+        End Function
+        Public Function Πβ() As String
             Return String.Empty
         End Function
         Public Function ΠΓ() As String
             Return String.Empty
         End Function
-        Public Function ΠΔ() As String
+        Public Function Πδ() As String
             Return String.Empty
         End Function
         Public Function ΠΕ() As String
             Return String.Empty
         End Function
-        Public Function ΠΖ() As String
+        Public Function Πζ() As String
             Return String.Empty
         End Function
-        Public Function ΠΌ() As String
+        Public Function Πη() As String
             Return String.Empty
         End Function
-        Public Function ΠΎ() As String
+        Public Function Πθ() As String
+            Return String.Empty
+        End Function
+        Public Function Πι() As String
+            Return String.Empty
+        End Function
+        Public Function Πκ() As String
+            Return String.Empty
+        End Function
+        Public Function Πλ() As String
+            Return String.Empty
+        End Function
+        Public Function Πμ() As String
+            Return String.Empty
+        End Function
+        Public Function Πν() As String
+            Return String.Empty
+        End Function
+        Public Function Πξ() As String
+            Return String.Empty
+        End Function
+        Public Function Πο() As String
+            Return String.Empty
+        End Function
+        Public Function Ππ() As String
+            Return String.Empty
+        End Function
+        Public Function ΠΡ() As String
+            Return String.Empty
+        End Function
+        Public Function Πς() As String
+            Return String.Empty
+        End Function
+        Public Function ΠΣ() As String
+            Return String.Empty
+        End Function
+        Public Function ΠΤ() As String
+            Return String.Empty
+        End Function
+        Public Function ΠΥ() As String
+            Return String.Empty
+        End Function
+        Public Function ΠΦ() As String
+            Return String.Empty
+        End Function
+        Public Function ΠΧ() As String
+            Return String.Empty
+        End Function
+        Public Function ΠΨ() As String
+            Return String.Empty
+        End Function
+        Public Function ΠΩ() As String
+            Return String.Empty
+        End Function
+        Public Function ΠΪ() As String
+            Return String.Empty
+        End Function
+        Public Function ΠΫ() As String
+            Return String.Empty
+        End Function
+        Public Function Πό() As String
+            Return String.Empty
+        End Function
+        Public Function Πύ() As String
             Return String.Empty
         End Function
         Public Function ΠΏ() As String
@@ -10970,16 +12353,16 @@ Namespace Global.ma
         Public Function Πг() As String
             Return String.Empty
         End Function
-        Public Function Πд() As String
+        Public Function ΠД() As String
             Return String.Empty
         End Function
         Public Function ΠЕ() As String
             Return String.Empty
         End Function
-        Public Function Πж() As String
+        Public Function ΠЖ() As String
             Return String.Empty
         End Function
-        Public Function Πз() As String
+        Public Function ΠЗ() As String
             Return String.Empty
         End Function
         Public Function Πи() As String
@@ -12236,19 +13619,70 @@ Namespace Global.ma
         Public Function 入力項目出力文字() As String
             Return String.Empty
         End Function
+        Public Function 内壁軸組行() As String
+            Return String.Empty
+        End Function
         Public Function 区() As String
+            Return String.Empty
+        End Function
+        Public Function 区域区分行() As String
+            Return String.Empty
+        End Function
+        Public Function 問11() As String
+            Return String.Empty
+        End Function
+        Public Function 問12() As String
+            Return String.Empty
+        End Function
+        Public Function 問121() As String
+            Return String.Empty
+        End Function
+        Public Function 問122() As String
+            Return String.Empty
+        End Function
+        Public Function 問123() As String
+            Return String.Empty
+        End Function
+        Public Function 問5() As String
+            Return String.Empty
+        End Function
+        Public Function 問6() As String
             Return String.Empty
         End Function
         Public Function 図番号見出し() As String
             Return String.Empty
         End Function
+        Public Function 地名行() As String
+            Return String.Empty
+        End Function
+        Public Function 地域行() As String
+            Return String.Empty
+        End Function
+        Public Function 垂木重量行() As String
+            Return String.Empty
+        End Function
         Public Function 壁() As String
+            Return String.Empty
+        End Function
+        Public Function 壁仕メモ保存名() As String
+            Return String.Empty
+        End Function
+        Public Function 壁仕メモ保存確認一() As String
+            Return String.Empty
+        End Function
+        Public Function 壁仕メモ保存確認二() As String
             Return String.Empty
         End Function
         Public Function 壁倍率文字() As String
             Return String.Empty
         End Function
         Public Function 外() As String
+            Return String.Empty
+        End Function
+        Public Function 外壁軸組行() As String
+            Return String.Empty
+        End Function
+        Public Function 天井重量行() As String
             Return String.Empty
         End Function
         Public Function 夫() As String
@@ -12263,10 +13697,43 @@ Namespace Global.ma
         Public Function 屋() As String
             Return String.Empty
         End Function
+        Public Function 屋根重量行() As String
+            Return String.Empty
+        End Function
+        Public Function 工事区分行() As String
+            Return String.Empty
+        End Function
+        Public Function 床仕上重量行() As String
+            Return String.Empty
+        End Function
+        Public Function 床工法行() As String
+            Return String.Empty
+        End Function
+        Public Function 床根太間隔行() As String
+            Return String.Empty
+        End Function
+        Public Function 床構造用合板行() As String
+            Return String.Empty
+        End Function
+        Public Function 床荷重行() As String
+            Return String.Empty
+        End Function
         Public Function 座標() As String
             Return String.Empty
         End Function
+        Public Function 建て方行() As String
+            Return String.Empty
+        End Function
+        Public Function 建め() As String
+            Return String.Empty
+        End Function
+        Public Function 建物区分行() As String
+            Return String.Empty
+        End Function
         Public Function 建物名称() As String
+            Return String.Empty
+        End Function
+        Public Function 建物名行() As String
             Return String.Empty
         End Function
         Public Function 建物重量選択1表示() As String
@@ -12302,19 +13769,58 @@ Namespace Global.ma
         Public Function 建築面積計算書面積表示() As String
             Return String.Empty
         End Function
+        Public Function 建設地行() As String
+            Return String.Empty
+        End Function
         Public Function 戸() As String
             Return String.Empty
         End Function
         Public Function 手摺壁天端高さH1と水平建物h0と水平建物h1は環境設定されます() As String
             Return String.Empty
         End Function
+        Public Function 指定行() As String
+            Return String.Empty
+        End Function
         Public Function 改行() As String
+            Return String.Empty
+        End Function
+        Public Function 改行コード() As String
+            Return String.Empty
+        End Function
+        Public Function 教21() As String
+            Return String.Empty
+        End Function
+        Public Function 数値2() As String
+            Return String.Empty
+        End Function
+        Public Function 明朝() As String
+            Return String.Empty
+        End Function
+        Public Function 枠組壁ファイル() As String
+            Return String.Empty
+        End Function
+        Public Function 柱符号記号頁1() As String
+            Return String.Empty
+        End Function
+        Public Function 柱符号記号頁2() As String
+            Return String.Empty
+        End Function
+        Public Function 柱符号記号頁3() As String
+            Return String.Empty
+        End Function
+        Public Function 格納() As String
             Return String.Empty
         End Function
         Public Function 桜() As String
             Return String.Empty
         End Function
         Public Function 梁() As String
+            Return String.Empty
+        End Function
+        Public Function 樹種スパムウッド() As String
+            Return String.Empty
+        End Function
+        Public Function 樹種ビバ() As String
             Return String.Empty
         End Function
         Public Function 水平スラブの項目が無いためXレベル戻し数を入力してください() As String
@@ -12347,6 +13853,15 @@ Namespace Global.ma
         Public Function 犬() As String
             Return String.Empty
         End Function
+        Public Function 独自壁1行() As String
+            Return String.Empty
+        End Function
+        Public Function 独自壁2行() As String
+            Return String.Empty
+        End Function
+        Public Function 独自壁3行() As String
+            Return String.Empty
+        End Function
         Public Function 猫羊牛() As String
             Return String.Empty
         End Function
@@ -12359,7 +13874,16 @@ Namespace Global.ma
         Public Function 猫豚馬() As String
             Return String.Empty
         End Function
+        Public Function 瓦重量行() As String
+            Return String.Empty
+        End Function
         Public Function 甲() As String
+            Return String.Empty
+        End Function
+        Public Function 画面中央メッセージ() As String
+            Return String.Empty
+        End Function
+        Public Function 略称名称行() As String
             Return String.Empty
         End Function
         Public Function 番号区切文字() As String
@@ -12371,13 +13895,28 @@ Namespace Global.ma
         Public Function 確認タイトル() As String
             Return String.Empty
         End Function
+        Public Function 禁止文字一() As String
+            Return String.Empty
+        End Function
+        Public Function 禁止文字二() As String
+            Return String.Empty
+        End Function
+        Public Function 禁止文字警告() As String
+            Return String.Empty
+        End Function
         Public Function 程利_復() As String
             Return String.Empty
         End Function
         Public Function 程利_止() As String
             Return String.Empty
         End Function
+        Public Function 立面方向行() As String
+            Return String.Empty
+        End Function
         Public Function 筋かい検索文字列() As String
+            Return String.Empty
+        End Function
+        Public Function 筋交量行() As String
             Return String.Empty
         End Function
         Public Function 総壁開口面積印刷() As String
@@ -12416,6 +13955,9 @@ Namespace Global.ma
         Public Function 記号_正() As String
             Return String.Empty
         End Function
+        Public Function 警告() As String
+            Return String.Empty
+        End Function
         Public Function 警告_処理続行() As String
             Return String.Empty
         End Function
@@ -12435,6 +13977,9 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function 達率() As String
+            Return String.Empty
+        End Function
+        Public Function 適用区分行() As String
             Return String.Empty
         End Function
         Public Function 部数初期値() As String
@@ -12477,6 +14022,9 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function 防() As String
+            Return String.Empty
+        End Function
+        Public Function 集成ファイル() As String
             Return String.Empty
         End Function
         Public Function 雨() As String
@@ -12524,7 +14072,67 @@ Namespace Global.ma
         Public Function 鳥龍鳥() As String
             Return String.Empty
         End Function
+        Public Function Ａ列() As String
+            Return String.Empty
+        End Function
+        Public Function Ｂ列() As String
+            Return String.Empty
+        End Function
+        Public Function Ｃ列() As String
+            Return String.Empty
+        End Function
+        Public Function Ｄ列() As String
+            Return String.Empty
+        End Function
+        Public Function Ｅ列() As String
+            Return String.Empty
+        End Function
+        Public Function Ｆ列() As String
+            Return String.Empty
+        End Function
+        Public Function Ｇ列() As String
+            Return String.Empty
+        End Function
+        Public Function Ｈ列() As String
+            Return String.Empty
+        End Function
+        Public Function Ｉ列() As String
+            Return String.Empty
+        End Function
+        Public Function Ｊ列() As String
+            Return String.Empty
+        End Function
+        Public Function Ｋ列() As String
+            Return String.Empty
+        End Function
+        Public Function Ｌ列() As String
+            Return String.Empty
+        End Function
+        Public Function Ｍ列() As String
+            Return String.Empty
+        End Function
+        Public Function Ｎ列() As String
+            Return String.Empty
+        End Function
+        Public Function Ｏ列() As String
+            Return String.Empty
+        End Function
+        Public Function Ｐ列() As String
+            Return String.Empty
+        End Function
+        Public Function Ｑ列() As String
+            Return String.Empty
+        End Function
+        Public Function Ｒ列() As String
+            Return String.Empty
+        End Function
         Public Function Ｒｔ() As String
+            Return String.Empty
+        End Function
+        Public Function Ｓ列() As String
+            Return String.Empty
+        End Function
+        Public Function Ｔ列() As String
             Return String.Empty
         End Function
         Public Function ｘ() As String
