@@ -5,6 +5,9 @@ Partial Public Class maincad
 
     Private iok As Boolean
     Private iqk As Integer
+    Private Sub 建物重量環境設定削除ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 建物重量環境設定削除ToolStripMenuItem.Click
+        tgc()
+    End Sub
     Private Sub tgc()
         ' Only the indices set here change; any index not listed keeps whatever value the array
         ' already held.

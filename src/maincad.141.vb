@@ -11,6 +11,14 @@ Partial Public Class maincad
 
 
     ''' <summary>
+    ''' KabeSeiri12 compares only rows whose column 12 matches, and KabeSeiri11 fills that column.
+    ''' </summary>
+    Private Sub 壁重複整理ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 壁重複整理ToolStripMenuItem.Click
+        mh.KabeSeiri11()
+        mh.KabeSeiri12()
+    End Sub
+
+    ''' <summary>
     ''' Runs on the menu click and also on every key press in Text簡ベタ基礎内立長. It first deletes
     ''' unclosed rooms, then optionally removes rooms whose floor duplicates another, redraws, and
     ''' reports the counts.

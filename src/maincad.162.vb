@@ -45,6 +45,10 @@ Partial Public Class maincad
         GamenSaihyoji()
     End Sub
 
+    Private Sub 選択解除ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 選択解除ToolStripMenuItem.Click
+        teq()
+    End Sub
+
     ''' <summary>
     ''' Clears the pending copied lines in imz without writing them to CadData.
     ''' </summary>

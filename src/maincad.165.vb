@@ -163,6 +163,9 @@ Partial Public Class maincad
         zokuseihensyu.Show()
 
     End Sub
+    Private Sub 属性編集ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 属性編集ToolStripMenuItem.Click
+        tgq()
+    End Sub
     ''' <summary>
     ''' This opens the attribute editor with no selection checks. Unlike tes, it always disables
     ''' GroupBox2 and clears the spec-load checkbox first.

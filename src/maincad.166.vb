@@ -3,6 +3,10 @@ Option Explicit On
 Partial Public Class maincad
         Inherits System.Windows.Forms.Form
 	
+    Private Sub 戻るToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 戻るToolStripMenuItem.Click
+        tgw()
+    End Sub
+
     '戻る
     Private Sub tgw()
         ' Undoes the last step for the current WorkStyle and WorkSentakuSyile. CadData rows run

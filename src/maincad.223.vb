@@ -1,6 +1,10 @@
 Partial Public Class maincad
 	Inherits System.Windows.Forms.Form
 	
+    Private Sub 詳細建物重量デフォルト値読込ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 詳細建物重量デフォルト値読込ToolStripMenuItem.Click
+        ma.mh.建物重量デフォルト値２()
+    End Sub
+
     Private Sub 柱負担検討７初期化_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button初期化.Click
         ' Only an explicit No cancels. The default button is Yes, so pressing Enter goes ahead
         ' with the reset.

@@ -1,6 +1,10 @@
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
+    Private Sub 環境設定削除ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 環境設定削除ToolStripMenuItem.Click
+        tga()
+    End Sub
+
     ''' <summary>
     ''' Writes fixed default values into specific slots of ma.mh.KankyoSettei. Only the indices
     ''' named below are written, so every other slot (6, 7, 12 to 18, 142 to 202 and so on) keeps

@@ -8,8 +8,33 @@ Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
     '-----------------------------------------------------
+    '原点移動：全ＤＡＴＡ・表示階
+    ''' <summary>
+    ''' Opens zokuseihensyu1 for the origin move (FromZokuseiHensyu1 = 1). GentenIDOALL moves every
+    ''' floor when GenTenIDO_AllCHK is set and floor Kaisu only otherwise. The dialog enables the
+    ''' menus and the board again when it closes.
+    ''' </summary>
+    Private Sub 全ＤＡＴＡToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 全ＤＡＴＡToolStripMenuItem.Click, 表示階ToolStripMenuItem.Click
+        GenTenIDO_AllCHK = (sender Is 全ＤＡＴＡToolStripMenuItem)
+        ファイルToolStripMenuItem.Enabled = False
+        読込履歴ToolStripMenuItem.Enabled = False
+        編集ToolStripMenuItem.Enabled = False
+        通り芯編集ToolStripMenuItem.Enabled = False
+        表示ToolStripMenuItem.Enabled = False
+        印刷ToolStripMenuItem.Enabled = False
+        環境設定ToolStripMenuItem.Enabled = False
+        ヘルプToolStripMenuItem.Enabled = False
+        Panel入力状態.Enabled = False
+        GroupBox1.Enabled = False
+        GroupBox2.Enabled = False
+        ToolStrip1.Enabled = False
+        main_bord.Enabled = False
+        FromZokuseiHensyu1 = 1
+        zokuseihensyu1.Show()
+    End Sub
+    '-----------------------------------------------------
     '全体を原点座標位置へ移動する
-    Private Sub 全体原点座標位置へ移動する(sender As Object, e As EventArgs) Handles 原点自動移動するToolStripMenuItem.Click, Text簡Ｒ小屋面積.KeyPress
+    Private Sub 全体原点座標位置へ移動する(sender As Object, e As EventArgs) Handles 原点自動移動するToolStripMenuItem.Click
         Dim Xsa As Single = 0
         Dim Ysa As Single = 0
 
@@ -65,7 +90,7 @@ Partial Public Class maincad
     End Sub
     '----------------------
     '原点移動前に戻す
-    Private Sub 前に戻す(sender As Object, e As EventArgs) Handles 前に戻すToolStripMenuItem.Click, 前に戻す２ToolStripMenuItem.Click, 前に戻す３ToolStripMenuItem.Click, Text簡Ｒ小屋荷重.KeyPress
+    Private Sub 前に戻す(sender As Object, e As EventArgs) Handles 前に戻すToolStripMenuItem.Click, 前に戻す２ToolStripMenuItem.Click, 前に戻す３ToolStripMenuItem.Click
 
         Select Case CallByName(sender, ml.kff(), CallType.Get)
             Case 10
@@ -100,7 +125,7 @@ Partial Public Class maincad
     End Sub
     '-----------------------------------------------------
     '補助線削除１
-    Private Sub 補助線全削除１(sender As Object, e As EventArgs) Handles 補助線全削除ToolStripMenuItem.Click, Text簡Ｒ小屋長積載.KeyPress
+    Private Sub 補助線全削除１(sender As Object, e As EventArgs) Handles 補助線全削除ToolStripMenuItem.Click
         If MessageBox.Show(ml.µЎ(), ml.kfm(),
              MessageBoxButtons.YesNo, MessageBoxIcon.Question,
              MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then

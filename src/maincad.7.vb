@@ -255,6 +255,19 @@ myerr:
 
 
     ''' <summary>
+    ''' HelpForm and Versionaa enable the main window again when they close.
+    ''' </summary>
+    Private Sub ヘルプToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ヘルプToolStripMenuItem1.Click
+        Me.Enabled = False
+        HelpForm.Show()
+    End Sub
+
+    Private Sub バージョン情報ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles バージョン情報ToolStripMenuItem.Click
+        Me.Enabled = False
+        Versionaa.Show()
+    End Sub
+
+    ''' <summary>
     ''' Also fires on each key press in Text外壁仕上重量24. Only the first open child window in this fixed
     ''' order is brought forward. The board is redrawn only when none of them is open.
     ''' </summary>
