@@ -90,6 +90,18 @@ Partial Public Class maincad
         inz.ScaleTransform(1, -1)
 
     End Sub
+    ''' <summary>
+    ''' Finishes the band that main_bord_MouseDown started (bDown): the press corner StartUserX/Y
+    ''' goes to imi/imm and the release point to imq/imr, converted as MouseDown converts the press
+    ''' (viewWidth and viewHeight still hold its plan-unit sizes), then tda applies the band.
+    ''' </summary>
+    Private Sub main_bord_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles main_bord.MouseUp
+        If ma.mh.bDown = False Or e.Button <> Windows.Forms.MouseButtons.Left Then Exit Sub
+        imi = StartUserX : imm = StartUserY
+        imq = e.X / ma.mh.scaleFactor + Int((-viewWidth) / 2 - viewWidth * ma.mh.GentenX)
+        imr = Int(viewHeight / 2 + viewHeight * ma.mh.GentenY) - e.Y / ma.mh.scaleFactor
+        tda()
+    End Sub
     Private Sub tda()
         ma.mh.bDown = False
         ' The held position becomes the current one before snapping or redrawing.

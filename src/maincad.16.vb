@@ -7,6 +7,26 @@ Partial Public Class maincad
     Dim inx As Integer
     Dim ipu As Boolean
 
+    ''' <summary>
+    ''' Starts the splitter drag in the gap between sub_bord and ShigutiMainBord, where
+    ''' SplitMouseMove shows the split cursor. inu is the grab point and inv, inw and inx the sizes
+    ''' the drag is measured from.
+    ''' </summary>
+    Private Sub maincad_SplitMouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
+
+        If mh.JikuHyoji = 0 Or mh.JikuHyoji = 4 Or ritumen_bord.Visible Then Exit Sub
+
+        If e.Button = Windows.Forms.MouseButtons.Left And e.X > sub_bord.Left And e.X < sub_bord.Left + sub_bord.Width And e.Y > sub_bord.Top + sub_bord.Height And e.Y < ShigutiMainBord.Top Then
+            ins = True
+            inu = e.Location
+            inv = sub_bord.Height
+            inw = ShigutiMainBord.Top
+            inx = ShigutiMainBord.Height
+            Cursor.Current = Cursors.HSplit
+        End If
+
+    End Sub
+
     Private Sub maincad_SplitMouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
 
         If mh.JikuHyoji = 0 Or mh.JikuHyoji = 4 Or ritumen_bord.Visible Then Exit Sub

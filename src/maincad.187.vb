@@ -31,6 +31,17 @@ Partial Public Class maincad
 
     End Sub
 
+    ''' <summary>
+    ''' Starts dragging a wall-spec panel by its title bar; inu is the grab point inside the panel.
+    ''' </summary>
+    Private Sub タイトルバー_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Panel壁仕様設定.MouseDown, Panel壁仕様複写.MouseDown
+        If e.Button = Windows.Forms.MouseButtons.Left Then
+            ins = True
+            inu = e.Location
+            DirectCast(sender, Control).Cursor = Cursors.SizeAll
+        End If
+    End Sub
+
     Private Sub タイトルバー_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Panel壁仕様複写.MouseUp, Panel壁仕様設定.MouseUp
         If e.Button = Windows.Forms.MouseButtons.Left Then
             ' Nothing assigned to a Boolean gives False. Both panels' cursors are reset whichever
@@ -119,6 +130,20 @@ Partial Public Class maincad
                     ShigutiMainBord.AutoScrollPosition = New Point(-s, -ss)
                 End If
 
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Starts panning the frame drawing while it is larger than its container; inu is the grab
+    ''' point.
+    ''' </summary>
+    Private Sub シギューティサブボード_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ShigutiSubBord.MouseDown
+        If ShigutiSubBord.Width > ShigutiMainBord.Width Or ShigutiSubBord.Height > ShigutiMainBord.Height Then
+            If e.Button = Windows.Forms.MouseButtons.Left Then
+                ins = True
+                inu = e.Location
+                ShigutiSubBord.Cursor = Cursors.Hand
             End If
         End If
     End Sub

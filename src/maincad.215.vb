@@ -28,6 +28,149 @@ Partial Public Class maincad
     End Sub
 
     ''' <summary>
+    ''' Set by テキスト選択処理 when a mouse click gave the box focus, so that テキスト選択_MouseDown
+    ''' selects the text once more after the click has placed the caret.
+    ''' </summary>
+    Private MustSelectAll As Boolean = False
+
+    ''' <summary>
+    ''' Selects the whole text of a box on entry while テキスト全選択 (mh.TextSentakuChk) is on.
+    ''' </summary>
+    Private Sub テキスト選択処理(ByVal msender As Object, ByVal e As EventArgs) Handles _
+            Text100.Enter, Text101.Enter, Text102.Enter, Text103.Enter, _
+            Text200.Enter, Text201.Enter, Text202.Enter, Text203.Enter, _
+            Text300.Enter, Text301.Enter, Text302.Enter, Text303.Enter, _
+            Textばらつき.Enter, Textバル地震時積載1.Enter, Textバル地震時積載2.Enter, Textバル地震時重量1.Enter, _
+            Textバル地震時重量2.Enter, Textバル採用重量1.Enter, Textバル採用重量2.Enter, Textバル断熱荷重1.Enter, _
+            Textバル断熱荷重2.Enter, Textバル積載1.Enter, Textバル積載2.Enter, Textバル積雪荷重1.Enter, _
+            Textバル積雪荷重2.Enter, Textバル荷重1.Enter, Textバル荷重2.Enter, Textバル重量1.Enter, _
+            Textバル重量2.Enter, Textバル面積1.Enter, Textバル面積2.Enter, Textベタ基礎コン重.Enter, _
+            Textベタ基礎内立厚.Enter, Textベタ基礎内立重.Enter, Textベタ基礎内立長.Enter, Textベタ基礎内立高.Enter, _
+            Textベタ基礎厚.Enter, Textベタ基礎合計重量.Enter, Textベタ基礎外立厚.Enter, Textベタ基礎外立重.Enter, _
+            Textベタ基礎外立長.Enter, Textベタ基礎外立高.Enter, Textベタ基礎採用重量.Enter, Textベタ基礎重.Enter, _
+            Textベタ基礎面.Enter, Text内壁仕上重量11.Enter, Text内壁仕上重量12.Enter, Text内壁仕上重量13.Enter, _
+            Text内壁仕上重量21.Enter, Text内壁仕上重量22.Enter, Text内壁仕上重量23.Enter, Text内壁仕上重量31.Enter, _
+            Text内壁仕上重量32.Enter, Text内壁仕上重量33.Enter, Text内壁採用重量1.Enter, Text内壁採用重量2.Enter, _
+            Text内壁採用重量3.Enter, Text内壁重量1.Enter, Text内壁重量2.Enter, Text内壁重量3.Enter, _
+            Text内壁長1.Enter, Text内壁長2.Enter, Text内壁長3.Enter, Text内壁開口率1.Enter, _
+            Text内壁開口率2.Enter, Text内壁開口率3.Enter, Text内壁面積1.Enter, Text内壁面積2.Enter, _
+            Text内壁面積3.Enter, Text単位グリッド.Enter, Text地耐力その他.Enter, Text地耐力平家.Enter, _
+            Text地耐力床面1.Enter, Text地耐力床面2.Enter, Text地耐力床面3.Enter, Text地耐力重量0.Enter, _
+            Text地耐力重量1.Enter, Text地耐力重量2.Enter, Text地耐力重量3.Enter, Text地耐力重量計.Enter, _
+            Text地耐力階高１階.Enter, Text地耐力階高２階.Enter, Text地耐力階高３階.Enter, Text地震地域係数.Enter, _
+            Text壁仕倍率１.Enter, Text壁仕倍率２.Enter, Text壁仕倍率３.Enter, Text壁仕要素１.Enter, _
+            Text壁仕要素２.Enter, Text壁仕要素３.Enter, Text外壁仕上重量11.Enter, Text外壁仕上重量12.Enter, _
+            Text外壁仕上重量13.Enter, Text外壁仕上重量14.Enter, Text外壁仕上重量21.Enter, Text外壁仕上重量22.Enter, _
+            Text外壁仕上重量23.Enter, Text外壁仕上重量24.Enter, Text外壁仕上重量31.Enter, Text外壁仕上重量32.Enter, _
+            Text外壁仕上重量33.Enter, Text外壁仕上重量34.Enter, Text外壁採用重量1.Enter, Text外壁採用重量2.Enter, _
+            Text外壁採用重量3.Enter, Text外壁重量1.Enter, Text外壁重量2.Enter, Text外壁重量3.Enter, _
+            Text外壁長1.Enter, Text外壁長2.Enter, Text外壁長3.Enter, Text外壁開口率1.Enter, _
+            Text外壁開口率2.Enter, Text外壁開口率3.Enter, Text外壁面積1.Enter, Text外壁面積2.Enter, _
+            Text外壁面積3.Enter, Text天井平家.Enter, Text天井１階.Enter, Text天井２階.Enter, _
+            Text小窓高.Enter, Text属性移動座標Ｘ.Enter, Text属性移動座標Ｙ.Enter, Text属性移動Ｘ.Enter, _
+            Text属性移動Ｙ.Enter, Text工事名称.Enter, Text工事場所.Enter, Text布地耐力その他均.Enter, _
+            Text布地耐力その他重.Enter, Text布地耐力その他長.Enter, Text布地耐力平家均.Enter, Text布地耐力平家重.Enter, _
+            Text布地耐力平家長.Enter, Text布基礎コン重.Enter, Text布基礎ベース巾.Enter, Text布基礎単位重.Enter, _
+            Text布基礎合計重.Enter, Text布基礎土コン重.Enter, Text布基礎平家重.Enter, Text布基礎平家長.Enter, _
+            Text布基礎無し重.Enter, Text布基礎無し長.Enter, Text布基礎立壁厚.Enter, Text布基礎立壁高1.Enter, _
+            Text布基礎立壁高2.Enter, Text布基礎２階重.Enter, Text布基礎２階長.Enter, Text布必要地耐力その他.Enter, _
+            Text布必要地耐力平家.Enter, Text床仕上重量11.Enter, Text床仕上重量12.Enter, Text床仕上重量13.Enter, _
+            Text床仕上重量21.Enter, Text床仕上重量22.Enter, Text床仕上重量23.Enter, Text床仕上重量31.Enter, _
+            Text床仕上重量32.Enter, Text床仕上重量33.Enter, Text床倍率1.Enter, Text床倍率2.Enter, _
+            Text床倍率3.Enter, Text床倍率4.Enter, Text床倍率5.Enter, Text床倍率仕様1.Enter, _
+            Text床倍率仕様2.Enter, Text床倍率仕様3.Enter, Text床倍率仕様4.Enter, Text床倍率仕様5.Enter, _
+            Text床地震時積載荷重1.Enter, Text床地震時積載荷重2.Enter, Text床地震時積載荷重3.Enter, Text床地震時重量1.Enter, _
+            Text床地震時重量2.Enter, Text床地震時重量3.Enter, Text床採用重量1.Enter, Text床採用重量2.Enter, _
+            Text床採用重量3.Enter, Text床積載荷重1.Enter, Text床積載荷重2.Enter, Text床積載荷重3.Enter, _
+            Text床重量1.Enter, Text床重量2.Enter, Text床重量3.Enter, Text床面積1.Enter, _
+            Text床面積2.Enter, Text床面積3.Enter, Text建物高h.Enter, Text掃出高.Enter, _
+            Text提出年月日.Enter, Text横架平家.Enter, Text横架１階.Enter, Text横架２階.Enter, _
+            Text準１倍率.Enter, Text準１材質.Enter, Text準２倍率.Enter, Text準３倍率.Enter, _
+            Text準３材質.Enter, Text準４倍率.Enter, Text準４材質.Enter, Text準５倍率.Enter, _
+            Text準５材質.Enter, Text積雪厚.Enter, Text筋かい面Ｘ１.Enter, Text筋かい面Ｘ２.Enter, _
+            Text筋かい面Ｘ３.Enter, Text筋かい面Ｙ１.Enter, Text筋かい面Ｙ２.Enter, Text筋かい面Ｙ３.Enter, _
+            Text腰窓中.Enter, Text腰窓大.Enter, Text設計事名１.Enter, Text設計事名２.Enter, _
+            Text設計事登録.Enter, Text設計住所１.Enter, Text設計住所２.Enter, Text設計氏名.Enter, _
+            Text設計資格.Enter, Text設計郵便.Enter, Text設計電話.Enter, Text階高平家.Enter, _
+            Text階高１階.Enter, Text階高２階.Enter, Text１種地盤.Enter, Text２種地盤.Enter, _
+            Text３種地盤.Enter
+        If ma.mh.TextSentakuChk = False Then Exit Sub
+        DirectCast(msender, TextBox).SelectAll()
+        ' A mouse click that gave focus places the caret right after Enter and undoes the
+        ' SelectAll. The flag lets MouseDown select the text once more.
+        If Control.MouseButtons <> Windows.Forms.MouseButtons.None Then
+            MustSelectAll = True
+        End If
+    End Sub
+
+    Private Sub テキスト選択_MouseDown(ByVal msender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles _
+            Text100.MouseDown, Text101.MouseDown, Text102.MouseDown, Text103.MouseDown, _
+            Text200.MouseDown, Text201.MouseDown, Text202.MouseDown, Text203.MouseDown, _
+            Text300.MouseDown, Text301.MouseDown, Text302.MouseDown, Text303.MouseDown, _
+            Textばらつき.MouseDown, Textバル地震時積載1.MouseDown, Textバル地震時積載2.MouseDown, Textバル地震時重量1.MouseDown, _
+            Textバル地震時重量2.MouseDown, Textバル採用重量1.MouseDown, Textバル採用重量2.MouseDown, Textバル断熱荷重1.MouseDown, _
+            Textバル断熱荷重2.MouseDown, Textバル積載1.MouseDown, Textバル積載2.MouseDown, Textバル積雪荷重1.MouseDown, _
+            Textバル積雪荷重2.MouseDown, Textバル荷重1.MouseDown, Textバル荷重2.MouseDown, Textバル重量1.MouseDown, _
+            Textバル重量2.MouseDown, Textバル面積1.MouseDown, Textバル面積2.MouseDown, Textベタ基礎コン重.MouseDown, _
+            Textベタ基礎内立厚.MouseDown, Textベタ基礎内立重.MouseDown, Textベタ基礎内立長.MouseDown, Textベタ基礎内立高.MouseDown, _
+            Textベタ基礎厚.MouseDown, Textベタ基礎合計重量.MouseDown, Textベタ基礎外立厚.MouseDown, Textベタ基礎外立重.MouseDown, _
+            Textベタ基礎外立長.MouseDown, Textベタ基礎外立高.MouseDown, Textベタ基礎採用重量.MouseDown, Textベタ基礎重.MouseDown, _
+            Textベタ基礎面.MouseDown, Text内壁仕上重量11.MouseDown, Text内壁仕上重量12.MouseDown, Text内壁仕上重量13.MouseDown, _
+            Text内壁仕上重量21.MouseDown, Text内壁仕上重量22.MouseDown, Text内壁仕上重量23.MouseDown, Text内壁仕上重量31.MouseDown, _
+            Text内壁仕上重量32.MouseDown, Text内壁仕上重量33.MouseDown, Text内壁採用重量1.MouseDown, Text内壁採用重量2.MouseDown, _
+            Text内壁採用重量3.MouseDown, Text内壁重量1.MouseDown, Text内壁重量2.MouseDown, Text内壁重量3.MouseDown, _
+            Text内壁長1.MouseDown, Text内壁長2.MouseDown, Text内壁長3.MouseDown, Text内壁開口率1.MouseDown, _
+            Text内壁開口率2.MouseDown, Text内壁開口率3.MouseDown, Text内壁面積1.MouseDown, Text内壁面積2.MouseDown, _
+            Text内壁面積3.MouseDown, Text単位グリッド.MouseDown, Text地耐力その他.MouseDown, Text地耐力平家.MouseDown, _
+            Text地耐力床面1.MouseDown, Text地耐力床面2.MouseDown, Text地耐力床面3.MouseDown, Text地耐力重量0.MouseDown, _
+            Text地耐力重量1.MouseDown, Text地耐力重量2.MouseDown, Text地耐力重量3.MouseDown, Text地耐力重量計.MouseDown, _
+            Text地耐力階高１階.MouseDown, Text地耐力階高２階.MouseDown, Text地耐力階高３階.MouseDown, Text地震地域係数.MouseDown, _
+            Text壁仕倍率１.MouseDown, Text壁仕倍率２.MouseDown, Text壁仕倍率３.MouseDown, Text壁仕要素１.MouseDown, _
+            Text壁仕要素２.MouseDown, Text壁仕要素３.MouseDown, Text外壁仕上重量11.MouseDown, Text外壁仕上重量12.MouseDown, _
+            Text外壁仕上重量13.MouseDown, Text外壁仕上重量14.MouseDown, Text外壁仕上重量21.MouseDown, Text外壁仕上重量22.MouseDown, _
+            Text外壁仕上重量23.MouseDown, Text外壁仕上重量24.MouseDown, Text外壁仕上重量31.MouseDown, Text外壁仕上重量32.MouseDown, _
+            Text外壁仕上重量33.MouseDown, Text外壁仕上重量34.MouseDown, Text外壁採用重量1.MouseDown, Text外壁採用重量2.MouseDown, _
+            Text外壁採用重量3.MouseDown, Text外壁重量1.MouseDown, Text外壁重量2.MouseDown, Text外壁重量3.MouseDown, _
+            Text外壁長1.MouseDown, Text外壁長2.MouseDown, Text外壁長3.MouseDown, Text外壁開口率1.MouseDown, _
+            Text外壁開口率2.MouseDown, Text外壁開口率3.MouseDown, Text外壁面積1.MouseDown, Text外壁面積2.MouseDown, _
+            Text外壁面積3.MouseDown, Text天井平家.MouseDown, Text天井１階.MouseDown, Text天井２階.MouseDown, _
+            Text小窓高.MouseDown, Text属性移動座標Ｘ.MouseDown, Text属性移動座標Ｙ.MouseDown, Text属性移動Ｘ.MouseDown, _
+            Text属性移動Ｙ.MouseDown, Text工事名称.MouseDown, Text工事場所.MouseDown, Text布地耐力その他均.MouseDown, _
+            Text布地耐力その他重.MouseDown, Text布地耐力その他長.MouseDown, Text布地耐力平家均.MouseDown, Text布地耐力平家重.MouseDown, _
+            Text布地耐力平家長.MouseDown, Text布基礎コン重.MouseDown, Text布基礎ベース巾.MouseDown, Text布基礎単位重.MouseDown, _
+            Text布基礎合計重.MouseDown, Text布基礎土コン重.MouseDown, Text布基礎平家重.MouseDown, Text布基礎平家長.MouseDown, _
+            Text布基礎無し重.MouseDown, Text布基礎無し長.MouseDown, Text布基礎立壁厚.MouseDown, Text布基礎立壁高1.MouseDown, _
+            Text布基礎立壁高2.MouseDown, Text布基礎２階重.MouseDown, Text布基礎２階長.MouseDown, Text布必要地耐力その他.MouseDown, _
+            Text布必要地耐力平家.MouseDown, Text床仕上重量11.MouseDown, Text床仕上重量12.MouseDown, Text床仕上重量13.MouseDown, _
+            Text床仕上重量21.MouseDown, Text床仕上重量22.MouseDown, Text床仕上重量23.MouseDown, Text床仕上重量31.MouseDown, _
+            Text床仕上重量32.MouseDown, Text床仕上重量33.MouseDown, Text床倍率1.MouseDown, Text床倍率2.MouseDown, _
+            Text床倍率3.MouseDown, Text床倍率4.MouseDown, Text床倍率5.MouseDown, Text床倍率仕様1.MouseDown, _
+            Text床倍率仕様2.MouseDown, Text床倍率仕様3.MouseDown, Text床倍率仕様4.MouseDown, Text床倍率仕様5.MouseDown, _
+            Text床地震時積載荷重1.MouseDown, Text床地震時積載荷重2.MouseDown, Text床地震時積載荷重3.MouseDown, Text床地震時重量1.MouseDown, _
+            Text床地震時重量2.MouseDown, Text床地震時重量3.MouseDown, Text床採用重量1.MouseDown, Text床採用重量2.MouseDown, _
+            Text床採用重量3.MouseDown, Text床積載荷重1.MouseDown, Text床積載荷重2.MouseDown, Text床積載荷重3.MouseDown, _
+            Text床重量1.MouseDown, Text床重量2.MouseDown, Text床重量3.MouseDown, Text床面積1.MouseDown, _
+            Text床面積2.MouseDown, Text床面積3.MouseDown, Text建物高h.MouseDown, Text掃出高.MouseDown, _
+            Text提出年月日.MouseDown, Text横架平家.MouseDown, Text横架１階.MouseDown, Text横架２階.MouseDown, _
+            Text準１倍率.MouseDown, Text準１材質.MouseDown, Text準２倍率.MouseDown, Text準３倍率.MouseDown, _
+            Text準３材質.MouseDown, Text準４倍率.MouseDown, Text準４材質.MouseDown, Text準５倍率.MouseDown, _
+            Text準５材質.MouseDown, Text積雪厚.MouseDown, Text筋かい面Ｘ１.MouseDown, Text筋かい面Ｘ２.MouseDown, _
+            Text筋かい面Ｘ３.MouseDown, Text筋かい面Ｙ１.MouseDown, Text筋かい面Ｙ２.MouseDown, Text筋かい面Ｙ３.MouseDown, _
+            Text腰窓中.MouseDown, Text腰窓大.MouseDown, Text設計事名１.MouseDown, Text設計事名２.MouseDown, _
+            Text設計事登録.MouseDown, Text設計住所１.MouseDown, Text設計住所２.MouseDown, Text設計氏名.MouseDown, _
+            Text設計資格.MouseDown, Text設計郵便.MouseDown, Text設計電話.MouseDown, Text階高平家.MouseDown, _
+            Text階高１階.MouseDown, Text階高２階.MouseDown, Text１種地盤.MouseDown, Text２種地盤.MouseDown, _
+            Text３種地盤.MouseDown
+        ' Runs only once after a mouse-driven Enter. The flag is cleared so later clicks place the
+        ' caret normally.
+        If MustSelectAll = True Then
+            DirectCast(msender, TextBox).SelectAll()
+            MustSelectAll = False
+        End If
+    End Sub
+
+
+    ''' <summary>
     ''' Runs once for each GH_XY value (1 and 2) and each floor section, then shows at most four
     ''' messages once every pass is done.
     ''' </summary>
