@@ -115,6 +115,80 @@ Partial Public Class maincad
     End Sub
 
     ''' <summary>
+    ''' Weight choice. Radio建物重量1 and 2 set 建物重量選択Chk (method 11) and Radio建物重量3 to 5 set
+    ''' 建物重量選択3Chk 1 to 3 (method 12), the values the loaders and 計算方法12_CheckedChanged check the
+    ''' radios from. Choice 2 of method 12 is the quick table (Button早見表呼出) and choice 3 the
+    ''' wall-quantity input (Button壁量係数入力); 計算方法12_CheckedChanged greys both before it checks
+    ''' a radio.
+    ''' </summary>
+    Private Sub Radio建物重量_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Radio建物重量1.CheckedChanged, Radio建物重量2.CheckedChanged, Radio建物重量3.CheckedChanged, Radio建物重量4.CheckedChanged, Radio建物重量5.CheckedChanged
+        If DirectCast(sender, RadioButton).Checked = False Then Exit Sub
+        ma.mh.GaiyoSetteiCHK = True
+        For Each rb As RadioButton In New RadioButton() {Radio建物重量1, Radio建物重量2, Radio建物重量3, Radio建物重量4, Radio建物重量5}
+            If rb.Checked Then
+                rb.BackColor = Color.FromArgb(192, 255, 255)
+            Else
+                rb.BackColor = Color.FromKnownColor(KnownColor.Control)
+            End If
+        Next
+        If Radio建物重量1.Checked Then ma.mh.建物重量選択Chk = True
+        If Radio建物重量2.Checked Then ma.mh.建物重量選択Chk = False
+        If Radio建物重量3.Checked Then ma.mh.建物重量選択3Chk = 1
+        If Radio建物重量4.Checked Then ma.mh.建物重量選択3Chk = 2
+        If Radio建物重量5.Checked Then ma.mh.建物重量選択3Chk = 3
+        Button早見表呼出.Enabled = Radio建物重量4.Checked
+        Button壁量係数入力.Enabled = Radio建物重量5.Checked
+        For Each bt As Button In New Button() {Button早見表呼出, Button壁量係数入力}
+            If bt.Enabled Then
+                bt.ForeColor = Color.Black
+            Else
+                bt.ForeColor = Color.LightGray
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The snow inputs are open only with snow; the reset that checks Radio積雪無 (mh.2.vb) leaves
+    ''' them disabled.
+    ''' </summary>
+    Private Sub Radio積雪_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Radio積雪有.CheckedChanged, Radio積雪無.CheckedChanged
+        ma.mh.GaiyoSetteiCHK = True
+        If Radio積雪有.Checked = True Then
+            Radio積雪有.BackColor = Color.FromArgb(192, 255, 255)
+            Radio積雪無.BackColor = Color.FromKnownColor(KnownColor.Control)
+        ElseIf Radio積雪無.Checked = True Then
+            Radio積雪有.BackColor = Color.FromKnownColor(KnownColor.Control)
+            Radio積雪無.BackColor = Color.FromArgb(192, 255, 255)
+        End If
+        Text屋根仕上重量15.Enabled = Radio積雪有.Checked
+        Text屋根仕上重量35.Enabled = Radio積雪有.Checked
+        Button屋根積雪計算1.Enabled = Radio積雪有.Checked
+        Button屋根積雪計算3.Enabled = Radio積雪有.Checked
+        Textバル積雪荷重1.Enabled = Radio積雪有.Checked
+        Textバル積雪荷重2.Enabled = Radio積雪有.Checked
+        Buttonバル積雪計算1.Enabled = Radio積雪有.Checked
+        Buttonバル積雪計算2.Enabled = Radio積雪有.Checked
+    End Sub
+
+    ''' <summary>
+    ''' Snow load per unit area from Text積雪厚 (m) and Text積雪単位荷重, worked out as
+    ''' Button積雪状態計算 and Button簡屋根面積複写 do (depth × unit load × 0.35, up to 0.01), into the
+    ''' snow field of the button's roof or balcony.
+    ''' </summary>
+    Private Sub Button屋根積雪計算_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button屋根積雪計算1.Click, Button屋根積雪計算3.Click, Buttonバル積雪計算1.Click, Buttonバル積雪計算2.Click
+        Dim snowLoad As Single = Fix(Val(Text積雪厚.Text) * Val(Text積雪単位荷重.Text) * 0.35 * 10 + 0.9) / 100
+        If sender Is Button屋根積雪計算1 Then
+            Text屋根仕上重量15.Text = Format(snowLoad, ma.ml.kfa)
+        ElseIf sender Is Button屋根積雪計算3 Then
+            Text屋根仕上重量35.Text = Format(snowLoad, ma.ml.kfa)
+        ElseIf sender Is Buttonバル積雪計算1 Then
+            Textバル積雪荷重1.Text = Format(snowLoad, ma.ml.kfa)
+        Else
+            Textバル積雪荷重2.Text = Format(snowLoad, ma.ml.kfa)
+        End If
+    End Sub
+
+    ''' <summary>
     ''' Any change here marks the overview settings as changed.
     ''' </summary>
     Private Sub Radio偏心_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Radio偏心１５.CheckedChanged, Radio偏心３０.CheckedChanged

@@ -260,6 +260,33 @@ Partial Public Class maincad
 
     End Sub
 
+    ''' <summary>
+    ''' Opens SankozuSansyo on the quick table (Sankozu 200) or on the spreadsheet tool that sets
+    ''' the wall quantities (220), locking the main screen as Button外壁補助説明_Click does for 230.
+    ''' </summary>
+    Private Sub Button早見表呼出_Click(sender As Object, e As System.EventArgs) Handles Button早見表呼出.Click, Button壁量係数入力.Click
+        If ma.mh.SankoFormChk = True Then Exit Sub
+        ファイルToolStripMenuItem.Enabled = False
+        読込履歴ToolStripMenuItem.Enabled = False
+        編集ToolStripMenuItem.Enabled = False
+        通り芯編集ToolStripMenuItem.Enabled = False
+        表示ToolStripMenuItem.Enabled = False
+        印刷ToolStripMenuItem.Enabled = False
+        環境設定ToolStripMenuItem.Enabled = False
+        ヘルプToolStripMenuItem.Enabled = False
+        Panel入力状態.Enabled = False
+        GroupBox1.Enabled = False
+        GroupBox2.Enabled = False
+        ToolStrip1.Enabled = False
+        main_bord.Enabled = False
+        If sender Is Button早見表呼出 Then
+            ma.mh.Sankozu = 200
+        Else
+            ma.mh.Sankozu = 220
+        End If
+        My.Forms.SankozuSansyo.Show()
+    End Sub
+
     Public Delegate Function tagCBTProc(ByVal nCode As Integer, ByVal wParam As IntPtr, ByVal lParam As Integer) As Integer
 
 End Class
