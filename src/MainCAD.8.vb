@@ -47,6 +47,7 @@ Partial Public Class maincad
             ' A count of 1 means this is the last instance, so the file is deleted and settings
             ' are saved. Otherwise, for example, 3 is rewritten as 2 and the save is skipped.
             If iqf = 1 Then
+                ipz = True
                 If Dir(ipy & ml.µФ, FileAttribute.Normal) <> "" Then
                     If mh.FozonHenkoChk2 = True Then
                         IO.File.Delete(ipy & ml.µФ)

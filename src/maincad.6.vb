@@ -185,6 +185,8 @@ NETROCK:
         Me.Width = (900)
         Me.Height = (700)
         Me.MinimumSize = New Size(100, 100)
+        ' The stored settings read above are applied over the default size.
+        tgb()
 
         GroupBox1.Left = (9)
         GroupBox1.Top = (49)
