@@ -39,7 +39,7 @@ Partial Public Class maincad
     ''' Shows the drop panel and disables the menus and the main controls, so dropping a file is the
     ''' only action left.
     ''' </summary>
-    Private Sub HelpToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripヘルプ.Click
+    Private Sub HelpToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripヘルプ.Click, 回避措置ToolStripMenuItem.Click
 
         Panelドラッグドロップ.Visible = True
         ファイルToolStripMenuItem.Enabled = False

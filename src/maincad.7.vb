@@ -262,6 +262,22 @@ myerr:
         HelpForm.Show()
     End Sub
 
+    ''' <summary>
+    ''' The help menu's notes. Each shows its own hidden text in an information box, as the panel
+    ''' help buttons do (Button太陽光Ｐ説明_Click).
+    ''' </summary>
+    Private Sub ヘルプ説明ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 免責ToolStripMenuItem.Click, 小屋裏物置の関係法令ToolStripMenuItem.Click, 柱金物補正１階ToolStripMenuItem.Click, 地震地域係数ToolStripMenuItem.Click, 軸組と一覧ToolStripMenuItem.Click, 起動不具合ToolStripMenuItem.Click, 赤枠異常ToolStripMenuItem.Click
+        Dim sKbseg As String = ""
+        If sender Is 免責ToolStripMenuItem Then sKbseg = ml.免責Message
+        If sender Is 小屋裏物置の関係法令ToolStripMenuItem Then sKbseg = ml.小屋裏物置の関係法令Message
+        If sender Is 柱金物補正１階ToolStripMenuItem Then sKbseg = ml.柱金物補正１階Message
+        If sender Is 地震地域係数ToolStripMenuItem Then sKbseg = ml.地震地域係数Message
+        If sender Is 軸組と一覧ToolStripMenuItem Then sKbseg = ml.軸組と一覧Message
+        If sender Is 起動不具合ToolStripMenuItem Then sKbseg = ml.起動不具合Message
+        If sender Is 赤枠異常ToolStripMenuItem Then sKbseg = ml.赤枠異常Message
+        MessageBox.Show(sKbseg, ml.ғ, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+    End Sub
+
     Private Sub バージョン情報ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles バージョン情報ToolStripMenuItem.Click
         Me.Enabled = False
         Versionaa.Show()
