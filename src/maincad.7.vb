@@ -262,6 +262,11 @@ myerr:
         HelpForm.Show()
     End Sub
 
+    Private Sub バージョン情報ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles バージョン情報ToolStripMenuItem.Click
+        Me.Enabled = False
+        Versionaa.Show()
+    End Sub
+
     ''' <summary>
     ''' The help menu's notes. Each shows its own hidden text in an information box, as the panel
     ''' help buttons do (Button太陽光Ｐ説明_Click).
@@ -276,11 +281,6 @@ myerr:
         If sender Is 起動不具合ToolStripMenuItem Then sKbseg = ml.起動不具合Message
         If sender Is 赤枠異常ToolStripMenuItem Then sKbseg = ml.赤枠異常Message
         MessageBox.Show(sKbseg, ml.ғ, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
-    End Sub
-
-    Private Sub バージョン情報ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles バージョン情報ToolStripMenuItem.Click
-        Me.Enabled = False
-        Versionaa.Show()
     End Sub
 
     ''' <summary>
