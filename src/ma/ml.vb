@@ -13613,6 +13613,9 @@ Namespace Global.ma
         Public Function 先頭記号2() As String
             Return String.Empty
         End Function
+        Public Function 免責Message() As String
+            Return String.Empty
+        End Function
         Public Function 入れ替え問合せ() As String
             Return String.Empty
         End Function
@@ -13658,6 +13661,9 @@ Namespace Global.ma
         Public Function 地域行() As String
             Return String.Empty
         End Function
+        Public Function 地震地域係数Message() As String
+            Return String.Empty
+        End Function
         Public Function 垂木重量行() As String
             Return String.Empty
         End Function
@@ -13689,6 +13695,9 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function 実線() As String
+            Return String.Empty
+        End Function
+        Public Function 小屋裏物置の関係法令Message() As String
             Return String.Empty
         End Function
         Public Function 小数書式() As String
@@ -13806,6 +13815,9 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function 柱符号記号頁3() As String
+            Return String.Empty
+        End Function
+        Public Function 柱金物補正１階Message() As String
             Return String.Empty
         End Function
         Public Function 格納() As String
@@ -13961,7 +13973,16 @@ Namespace Global.ma
         Public Function 警告_処理続行() As String
             Return String.Empty
         End Function
+        Public Function 赤枠異常Message() As String
+            Return String.Empty
+        End Function
+        Public Function 起動不具合Message() As String
+            Return String.Empty
+        End Function
         Public Function 軟弱地盤低減係数() As String
+            Return String.Empty
+        End Function
+        Public Function 軸組と一覧Message() As String
             Return String.Empty
         End Function
         Public Function 透かしフォント名() As String
