@@ -398,8 +398,8 @@ Partial Public Class maincad
         End If
         ' These steps run even after the warnings above, since none of the warnings stops the
         ' calculation.
-        tfp()
-        tfq()
-        tfr()
+        床面積確認壁量()
+        床面積確認柱負担()
+        床面積確認簡易重量()
     End Sub
 End Class

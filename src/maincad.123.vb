@@ -4,7 +4,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Works out, for floor levels 1 to 3, the slab area in the outer quarters of each level's
     ''' span: column 0 is the low-X quarter, 1 the high-X quarter, 2 the low-Y quarter and 3 the
-    ''' high-Y quarter. Four-cornered slabs are summed first, then polygonal slabs; then tcm runs
+    ''' high-Y quarter. Four-cornered slabs are summed first, then polygonal slabs; then CalcSideEndArea runs
     ''' and everything is rounded.
     ''' </summary>
     Private Sub tci()
@@ -28,7 +28,7 @@ Partial Public Class maincad
                 mh.JusikuBalMenseki(ka, kb) = 0
             Next kb
         Next ka
-        ' With neither kind of slab there is nothing to sum. The array stays all zero, and tcm and
+        ' With neither kind of slab there is nothing to sum. The array stays all zero, and CalcSideEndArea and
         ' the rounding are skipped.
         If mh.Kaku4Count = 0 And mh.TakakuYukaCount = 0 Then
             Exit Sub
@@ -586,7 +586,7 @@ BALL_BINy2:
 
         ' Called after all four columns are summed and before the rounding below. Keep this order
         ' so that rounding stays the last step here.
-        tcm()
+        CalcSideEndArea()
 
         '接線方向塗り面積
         For ka = 0 To 3

@@ -576,8 +576,8 @@ Partial Public Class maincad
                     ' The weight is computed and split onto each floor before any wall calculation
                     ' reads it.
                     If mh.Hoho1JurypChk = True Then
-                        Call tig() '計算前に重量計算する
-                        Call tih()   '各床に分配する
+                        Call jsKaze3() '計算前に重量計算する
+                        Call Button必要壁量計算_Click(Button必要壁量計算, EventArgs.Empty)   '各床に分配する
                     End If
 
                     If mh.Sankozu = 100 And mh.SankoFormChk = True Then

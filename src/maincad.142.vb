@@ -551,12 +551,12 @@ Partial Public Class maincad
             GoTo sukipu0
         End If
 
-        Call tdn()      ''天井根太の欠損
+        Call YukaJuhuku_Kaku3()      ''天井根太の欠損
         If mh.YukaJuhukuUMU Then
             GoTo sukipu0
         End If
 
-        Call tdo()      ''軒樋
+        Call YukaJuhuku_Kaku4()      ''軒樋
         If mh.YukaJuhukuUMU Then
             GoTo sukipu0
         End If

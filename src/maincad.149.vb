@@ -53,16 +53,16 @@ Partial Public Class maincad
 
             ma.mh.SumiKadoCount = 0
 
-            ' tdt() runs once per storey, after iqn already holds that storey and before ListBox3
+            ' S座標選択処理() runs once per storey, after iqn already holds that storey and before ListBox3
             ' is read.
-            tdt()
+            S座標選択処理()
 
             For tCount = 0 To ListBox3.Items.Count - 1
                 ' Entries are decoded as (value - 500000) / 10. For example, "512000" gives 1200
                 ' and "497000" gives -300.
                 iqm = (Val(ListBox3.Items(tCount).ToString) - 500000) / 10
-                ' ListBox4 is read only after tdu() has run for this row.
-                tdu()
+                ' ListBox4 is read only after S座標選択処理2() has run for this row.
+                S座標選択処理2()
                 For tCount2 = 0 To ListBox4.Items.Count - 1
 
                     iql = (Val(ListBox4.Items(tCount2).ToString) - 500000) / 10

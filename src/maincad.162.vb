@@ -104,7 +104,7 @@ Partial Public Class maincad
             ma.mh.TyokuKaberituMensekiChk = False
             CheckＤＦ壁率比面積.BackColor = Color.FromKnownColor(KnownColor.Control)
             CheckＤＦ壁率比面積.Text = ma.ml.oom
-            tgl()
+            tgk()
         Else
             ma.mh.TyokuKaberituMensekiChk = True
             CheckＤＦ壁率比面積.BackColor = Color.FromArgb(192, 255, 255)

@@ -63,7 +63,7 @@ Partial Public Class maincad
                                 mh.CadData(ii, 1) = zahyoX + imq
                                 mh.CadData(ii, 2) = zahyoY + imr
                                 ' iit only records that at least one type 500 row was touched, so
-                                ' tfn() runs once after all loops.
+                                ' UpdateTakakuYukaData() runs once after all loops.
                                 If mh.CadData(ii, 0) = 500 Then iit = 1
                             ElseIf mh.CadData(ii, 8) = mh.Kaisu And (mh.CadData(ii, 0) = 5 Or mh.CadData(ii, 0) = 500) And mh.CadData(ii, 7) = 5 And mh.SankakuData(1, 1) - 1 <= Val(mh.CadData(ii, 3)) And mh.SankakuData(1, 1) + 1 >= Val(mh.CadData(ii, 3)) And mh.SankakuData(1, 2) - 1 <= Val(mh.CadData(ii, 4)) And mh.SankakuData(1, 2) + 1 >= Val(mh.CadData(ii, 4)) Then
                                 mh.CadData(ii, 3) = zahyoX + imq
@@ -124,8 +124,8 @@ Partial Public Class maincad
                     End If
 
                 End If
-                ' tfn() runs only when a type 500 row moved, and only in this selection mode.
-                If iit = 1 Then tfn()
+                ' UpdateTakakuYukaData() runs only when a type 500 row moved, and only in this selection mode.
+                If iit = 1 Then UpdateTakakuYukaData()
 
             End If
             戻るToolStripMenuItem.Enabled = True

@@ -117,6 +117,16 @@ Partial Public Class maincad
         End If
     End Sub
 
+    ''' <summary>
+    ''' Takes the snapshot of the adopted weights that the ground-bearing total was built from, so
+    ''' jsKaze2 can tell later whether they have changed. jsZyuryoOld is sized here for jsKaze's
+    ''' 21 slots.
+    ''' </summary>
+    Private Sub tnr()
+        ReDim jsZyuryoOld(20)
+        jsKaze()
+    End Sub
+
     Private Sub Button簡地耐力重量複写_Click( _
    ByVal sender As Object, ByVal e As System.EventArgs) Handles Button簡地耐力重量複写.Click
         tnk()

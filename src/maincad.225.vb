@@ -305,7 +305,7 @@ Partial Public Class maincad
                     End If
                 Else
                     If iix = False Then
-                        tih() '必要壁量をクリア
+                        Button必要壁量計算_Click(Button必要壁量計算, EventArgs.Empty) '必要壁量をクリア
                     End If
                 End If
 

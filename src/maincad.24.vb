@@ -153,7 +153,7 @@ ShowFloorArea:
                 GroupBox55.Visible = True
                 CheckＮ値用倍率.Visible = True
             End If
-            tfc()
+            壁仕様禁止文字確認()
             tkx()
             Picture特殊壁.Focus()
         ElseIf Me.TabControl1.SelectedTab.Text = ma.ml.pgp Then
@@ -281,7 +281,7 @@ KeepPillarHeights:
                 Label屋根積雪荷重1.Text = ma.ml.naw
             End If
 
-            tfq()
+            床面積確認柱負担()
             Panel制震太陽.Focus()
         ElseIf Me.TabControl1.SelectedTab.Text = ma.ml.pgv Then
             If Val(Text内訳Af1.Text) = 0 Then
@@ -592,7 +592,7 @@ KeepDetailHeights:
                 Label583.Visible = True
                 Text簡地耐力床面2.Visible = True
             End If
-            tfr()
+            床面積確認簡易重量()
             iix = False
             ma.mh.PrintSentakuChk = True
             印刷ToolStripMenuItem.Enabled = True
@@ -698,7 +698,7 @@ KeepSimpleHeights:
                     Group太陽光Ｐ面積係数.Top = Group層せん断力2.Top + Group層せん断力2.Height + 10 + Group建物重量算出諸元.Height + 10
                 End If
             End If
-            tfp()
+            床面積確認壁量()
             Panel必要壁量.Focus()
         End If
         ' This repeats the copy from the start, so flags raised by the branch methods during this

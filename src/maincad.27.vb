@@ -24,7 +24,7 @@ Partial Public Class maincad
     Dim windClickCount As Integer
     ''' <summary>
     ''' While True, the handlers skip work that should follow a user edit: clearing results,
-    ''' prompts, counters and tfy.
+    ''' prompts, counters and ClearZeroEarthquakeLabels.
     ''' </summary>
     Dim isLoading As Boolean
     Dim tabPageHelper As ma.mh.mj
@@ -221,8 +221,8 @@ Partial Public Class maincad
 
             Label798.Text = ma.ml.pfa
             Label797.Text = ma.ml.pfa
-            ' tfy is skipped during a load, so loaded values stay as they are.
-            If isLoading = False Then tfy()
+            ' ClearZeroEarthquakeLabels is skipped during a load, so loaded values stay as they are.
+            If isLoading = False Then ClearZeroEarthquakeLabels()
 
         Else
             If ma.mh.KeisanHoho = 11 Then

@@ -96,7 +96,7 @@ Partial Public Class maincad
             ' the print panel and re-enables the menus.
             On Error GoTo PrintNAGE
             If irq = True Then
-                tns()
+                jsKaze2()
             End If
 
             Radio表示印刷.Checked = True
@@ -446,8 +446,8 @@ TaiyoGoto:
 
 TaiyoSkip:
         If mh.Hoho1JurypChk = True Then
-            tig()
-            tih()
+            jsKaze3()
+            Button必要壁量計算_Click(Button必要壁量計算, EventArgs.Empty)
         End If
 
 

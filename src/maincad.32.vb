@@ -1304,9 +1304,9 @@ pipi7:
         ' The redraw runs only after every setting above has been copied into mh.
         GamenSaihyoji()
         mh.PrintSentakuChk = False
-        tfp()
-        tfq()
-        tfr()
+        床面積確認壁量()
+        床面積確認柱負担()
+        床面積確認簡易重量()
         main_bord.Focus()
     End Sub
 
