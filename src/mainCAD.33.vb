@@ -402,4 +402,36 @@ Partial Public Class maincad
         床面積確認柱負担()
         床面積確認簡易重量()
     End Sub
+
+    ''' <summary>
+    ''' Rewrites the seismic labels 地震１階/２階 from the quick-table factors in mh.JisinBairitu:
+    ''' row 0 without snow, row 1 with snow, column WKaidate * 3 for the first storey and the next
+    ''' column for the second. A ground factor WJibanBairitu and a region factor 早見地域係数 other
+    ''' than 1 multiply the value, which is then rounded up by Fix(x + 0.9) as the quick table
+    ''' does. Without the quick table (method 12) or a value in the row, the labels stay as they
+    ''' are.
+    ''' </summary>
+    Private Sub tfs()
+        Dim r, c As Integer
+        Dim k As Single
+        If Radio計算方法12.Checked = False Or mh.HayamiHyoChk = False Then Exit Sub
+        If Radio積雪無.Checked = True Then
+            r = 0
+        Else
+            r = 1
+        End If
+        c = Val(mh.WKaidate) * 3
+        If Val(mh.JisinBairitu(r, c)) = 0 Then Exit Sub
+        k = 1
+        If Val(mh.WJibanBairitu) > 0 And Val(mh.WJibanBairitu) <> 1 Then k = k * Val(mh.WJibanBairitu)
+        If mh.早見地域係数 > 0 And mh.早見地域係数 <> 1 Then k = k * mh.早見地域係数
+        If k = 1 Then
+            Label地震１階.Text = mh.JisinBairitu(r, c)
+            Label地震２階.Text = mh.JisinBairitu(r, c + 1)
+        Else
+            Label地震１階.Text = Fix(k * mh.JisinBairitu(r, c) + 0.9)
+            Label地震２階.Text = Fix(k * mh.JisinBairitu(r, c + 1) + 0.9)
+        End If
+        If Val(mh.WKaidate) = 0 Then Label地震２階.Text = ""
+    End Sub
 End Class

@@ -1596,4 +1596,349 @@ Partial Public Class maincad
         End Select
     End Sub
 
+    ''' <summary>
+    ''' Runs the input checks made before a wall calculation: the Af floor areas against the
+    ''' storey labels (jsKaze4), then the roof class against the roof finish (jsKaze5). Each only
+    ''' warns, so the calculation goes on either way.
+    ''' </summary>
+    Private Sub tnt()
+        jsKaze4()
+        jsKaze5()
+    End Sub
+
+    ''' <summary>
+    ''' Rebuilds the quarter-strip floor areas (JusokuTakakuMenseki, JusikuKaiMenseki1/2) after
+    ''' tch, tci and tcj. CalcJusokuMenseki only adds to these tables, so they are cleared first.
+    ''' </summary>
+    Private Sub tcn()
+        Dim i, j As Integer
+        For i = 0 To 3
+            For j = 0 To 3
+                mh.JusokuTakakuMenseki(i, j) = 0
+            Next j
+        Next i
+        For i = 0 To 1
+            For j = 0 To 3
+                mh.JusikuKaiMenseki1(i, j) = 0
+                mh.JusikuKaiMenseki2(i, j) = 0
+            Next j
+        Next i
+        CalcJusokuMenseki()
+    End Sub
+
+    ''' <summary>
+    ''' Floor areas of storeys 1 to 3 from the drawn floors: quads (CadData type 2), triangles
+    ''' (type 5) and polygons (type 500), one figure per storey (column 8) and figure number (column
+    ''' 9). A quad takes the box of its edges; a triangle or polygon takes the points its rows start
+    ''' at, in row order, as UpdateTakakuYukaData does. Coordinates are in mm and areas in m², cut
+    ''' to four decimals. Each figure adds one row to YukaSyuturyokuData1-3 (0 width, 1 depth, 4
+    ''' area, 5 type), its area to SumYukaMensekiB, SumYukaMenseki and 重床面積, and its first
+    ''' moment (area × centre in m) to SumNX/SumNY. A storey's totals are also its share (the Sub
+    ''' arrays) in the storey below. The extent of each storey goes to MaxWidthX1..Y2, and tpg then
+    ''' places the centres of gravity.
+    ''' </summary>
+    Private Sub toy()
+        Dim i, n, k, c, kind As Integer
+        Dim px(31), py(31) As Double
+        Dim a2, a, sx, sy, w, d As Double
+        Dim x1, x2, y1, y2 As Double
+        Dim first(3) As Boolean
+        Dim key As String
+        Dim done As New System.Collections.Generic.List(Of String)
+        Dim tbl(,) As Object
+        For k = 1 To 3
+            mh.SumYukaMenseki(k) = 0 : mh.SumYukaMensekiB(k) = 0 : mh.重床面積(k) = 0
+            mh.SumNX(k) = 0 : mh.SumNY(k) = 0
+            mh.SumYukaMensekiSub(k) = 0 : mh.SumNXSub(k) = 0 : mh.SumNYSub(k) = 0
+            mh.YukaMaisu(k) = 0
+            mh.MaxWidthX1(k) = 0 : mh.MaxWidthX2(k) = 0 : mh.MaxWidthY1(k) = 0 : mh.MaxWidthY2(k) = 0
+            first(k) = True
+        Next k
+        For i = 1 To mh.LineCount
+            kind = Val(mh.CadData(i, 0))
+            k = Val(mh.CadData(i, 8))
+            If (kind = 2 Or kind = 5 Or kind = 500) And k >= 1 And k <= 3 Then
+                key = kind & "," & k & "," & mh.CadData(i, 9)
+                If done.Contains(key) = False Then
+                    done.Add(key)
+                    c = 0
+                    x1 = Val(mh.CadData(i, 1)) : x2 = x1 : y1 = Val(mh.CadData(i, 2)) : y2 = y1
+                    For n = i To mh.LineCount
+                        If Val(mh.CadData(n, 0)) = kind And Val(mh.CadData(n, 8)) = k And mh.CadData(n, 9) = mh.CadData(i, 9) And c < 30 Then
+                            c = c + 1
+                            px(c) = Val(mh.CadData(n, 1)) : py(c) = Val(mh.CadData(n, 2))
+                            x1 = Math.Min(x1, Math.Min(px(c), Val(mh.CadData(n, 3))))
+                            x2 = Math.Max(x2, Math.Max(px(c), Val(mh.CadData(n, 3))))
+                            y1 = Math.Min(y1, Math.Min(py(c), Val(mh.CadData(n, 4))))
+                            y2 = Math.Max(y2, Math.Max(py(c), Val(mh.CadData(n, 4))))
+                        End If
+                    Next n
+                    w = x2 - x1 : d = y2 - y1
+                    If kind = 2 Then
+                        a = w * d
+                        sx = (x1 + x2) / 2 : sy = (y1 + y2) / 2
+                    ElseIf c >= 3 Then
+                        ' Shoelace sum over the closed ring; the centre follows from the same
+                        ' cross products.
+                        px(c + 1) = px(1) : py(c + 1) = py(1)
+                        a2 = 0 : sx = 0 : sy = 0
+                        For n = 1 To c
+                            a = px(n) * py(n + 1) - px(n + 1) * py(n)
+                            a2 = a2 + a
+                            sx = sx + (px(n) + px(n + 1)) * a
+                            sy = sy + (py(n) + py(n + 1)) * a
+                        Next n
+                        If a2 = 0 Then GoTo NextFigure
+                        sx = sx / (3 * a2) : sy = sy / (3 * a2)
+                        a = Math.Abs(a2) / 2
+                    Else
+                        GoTo NextFigure
+                    End If
+                    a = Fix(a / 100) / 10000
+                    mh.SumYukaMensekiB(k) = mh.SumYukaMensekiB(k) + a
+                    mh.SumYukaMenseki(k) = mh.SumYukaMenseki(k) + a
+                    mh.重床面積(k) = mh.重床面積(k) + a
+                    mh.SumNX(k) = mh.SumNX(k) + a * sx / 1000
+                    mh.SumNY(k) = mh.SumNY(k) + a * sy / 1000
+                    If first(k) Then
+                        mh.MaxWidthX1(k) = x1 : mh.MaxWidthX2(k) = x2 : mh.MaxWidthY1(k) = y1 : mh.MaxWidthY2(k) = y2
+                        first(k) = False
+                    Else
+                        If x1 < mh.MaxWidthX1(k) Then mh.MaxWidthX1(k) = x1
+                        If x2 > mh.MaxWidthX2(k) Then mh.MaxWidthX2(k) = x2
+                        If y1 < mh.MaxWidthY1(k) Then mh.MaxWidthY1(k) = y1
+                        If y2 > mh.MaxWidthY2(k) Then mh.MaxWidthY2(k) = y2
+                    End If
+                    If mh.YukaMaisu(k) < 100 Then
+                        mh.YukaMaisu(k) = mh.YukaMaisu(k) + 1
+                        Select Case k
+                            Case 1
+                                tbl = mh.YukaSyuturyokuData1
+                            Case 2
+                                tbl = mh.YukaSyuturyokuData2
+                            Case Else
+                                tbl = mh.YukaSyuturyokuData3
+                        End Select
+                        For n = 0 To 9
+                            tbl(mh.YukaMaisu(k), n) = 0
+                        Next n
+                        tbl(mh.YukaMaisu(k), 0) = w
+                        tbl(mh.YukaMaisu(k), 1) = d
+                        tbl(mh.YukaMaisu(k), 4) = a
+                        tbl(mh.YukaMaisu(k), 5) = kind
+                        tbl(mh.YukaMaisu(k), 8) = ""
+                    End If
+                End If
+            End If
+NextFigure:
+        Next i
+        For k = 1 To 3
+            mh.SumYukaMensekiSub(k) = mh.SumYukaMenseki(k)
+            mh.SumNXSub(k) = mh.SumNX(k)
+            mh.SumNYSub(k) = mh.SumNY(k)
+        Next k
+        mh.YukaMensekiSanteiCHK = True
+        tpg()
+    End Sub
+
+    ''' <summary>
+    ''' Wall amounts of the bearing walls (CadData type 4) per storey (column 8, 1 to 3). A wall
+    ''' whose ends share Y runs in X, one whose ends share X runs in Y; its amount is factor
+    ''' (column 5) × length, cut as Fix(factor × length × 10) / 100 as tpa does. The sums go to
+    ''' SumKabeRyoX/Y and SumKabeRyoX1/Y1, the first moments to SumKabeKryoriX/Y, one row per wall
+    ''' to KabeSyuturyokuData1-3X/Y with the columns tpa uses, then the centre of rigidity
+    ''' (GosinX/Y), the torsion sums, the elastic radii, the eccentric distances and ratios and the
+    ''' allowed distances, by the formulas tpa applies to its Seino_ arrays. Slanted walls are
+    ''' not counted here.
+    ''' </summary>
+    Private Sub tpb()
+        Dim i, k, n, m As Integer
+        Dim f, L, r As Double
+        Dim tbl(,) As Object
+        For k = 0 To 3
+            mh.SumKabeRyoX(k) = 0 : mh.SumKabeRyoY(k) = 0
+            mh.SumKabeRyoX1(k) = 0 : mh.SumKabeRyoY1(k) = 0
+            mh.SumKabeKryoriX(k) = 0 : mh.SumKabeKryoriY(k) = 0
+            mh.SumKabeNejiriX(k) = 0 : mh.SumKabeNejiriY(k) = 0
+            mh.KabeMaisuDataX(k) = 0 : mh.KabeMaisuDataY(k) = 0
+            mh.GosinX(k) = 0 : mh.GosinY(k) = 0
+        Next k
+        For n = 0 To 100
+            For m = 0 To 10
+                mh.KabeSyuturyokuData1X(n, m) = 0 : mh.KabeSyuturyokuData1Y(n, m) = 0
+                mh.KabeSyuturyokuData2X(n, m) = 0 : mh.KabeSyuturyokuData2Y(n, m) = 0
+                mh.KabeSyuturyokuData3X(n, m) = 0 : mh.KabeSyuturyokuData3Y(n, m) = 0
+            Next m
+        Next n
+        For i = 1 To mh.LineCount
+            k = Val(mh.CadData(i, 8))
+            If mh.CadData(i, 0) = 4 And k >= 1 And k <= 3 Then
+                f = Val(mh.CadData(i, 5))
+                If Val(mh.CadData(i, 2)) = Val(mh.CadData(i, 4)) Then
+                    L = Math.Abs(Val(mh.CadData(i, 3)) - Val(mh.CadData(i, 1)))
+                    r = Fix(f * L * 10) / 100
+                    mh.SumKabeRyoX(k) = mh.SumKabeRyoX(k) + r
+                    mh.SumKabeKryoriX(k) = mh.SumKabeKryoriX(k) + r * Val(mh.CadData(i, 2))
+                    If mh.KabeMaisuDataX(k) < 100 Then
+                        mh.KabeMaisuDataX(k) = mh.KabeMaisuDataX(k) + 1
+                        Select Case k
+                            Case 1
+                                tbl = mh.KabeSyuturyokuData1X
+                            Case 2
+                                tbl = mh.KabeSyuturyokuData2X
+                            Case Else
+                                tbl = mh.KabeSyuturyokuData3X
+                        End Select
+                        n = mh.KabeMaisuDataX(k)
+                        tbl(n, 0) = mh.CadData(i, 2)
+                        tbl(n, 7) = mh.CadData(i, 1)
+                        tbl(n, 1) = mh.CadData(i, 5)
+                        tbl(n, 2) = L
+                        tbl(n, 3) = r
+                        ipj = i
+                        tex()
+                        tbl(n, 4) = iou
+                        tbl(n, 8) = Fix(f * L * Val(mh.CadData(i, 1)) / 10) / 1000
+                    End If
+                ElseIf Val(mh.CadData(i, 1)) = Val(mh.CadData(i, 3)) Then
+                    L = Math.Abs(Val(mh.CadData(i, 4)) - Val(mh.CadData(i, 2)))
+                    r = Fix(f * L * 10) / 100
+                    mh.SumKabeRyoY(k) = mh.SumKabeRyoY(k) + r
+                    mh.SumKabeKryoriY(k) = mh.SumKabeKryoriY(k) + r * Val(mh.CadData(i, 1))
+                    If mh.KabeMaisuDataY(k) < 100 Then
+                        mh.KabeMaisuDataY(k) = mh.KabeMaisuDataY(k) + 1
+                        Select Case k
+                            Case 1
+                                tbl = mh.KabeSyuturyokuData1Y
+                            Case 2
+                                tbl = mh.KabeSyuturyokuData2Y
+                            Case Else
+                                tbl = mh.KabeSyuturyokuData3Y
+                        End Select
+                        n = mh.KabeMaisuDataY(k)
+                        tbl(n, 0) = mh.CadData(i, 1)
+                        tbl(n, 7) = mh.CadData(i, 2)
+                        tbl(n, 1) = mh.CadData(i, 5)
+                        tbl(n, 2) = L
+                        tbl(n, 3) = r
+                        ipj = i
+                        tex()
+                        tbl(n, 4) = iou
+                        tbl(n, 8) = Fix(f * L * Val(mh.CadData(i, 1)) / 10) / 1000
+                    End If
+                End If
+            End If
+        Next i
+        For k = 1 To 3
+            mh.SumKabeRyoX(k) = Fix(mh.SumKabeRyoX(k) * 100 + 0.5) / 100
+            mh.SumKabeRyoY(k) = Fix(mh.SumKabeRyoY(k) * 100 + 0.5) / 100
+            mh.SumKabeRyoX1(k) = mh.SumKabeRyoX(k)
+            mh.SumKabeRyoY1(k) = mh.SumKabeRyoY(k)
+            If mh.SumKabeRyoX(k) > 0 Then mh.GosinY(k) = Fix(mh.SumKabeKryoriX(k) / mh.SumKabeRyoX(k))
+            If mh.SumKabeRyoY(k) > 0 Then mh.GosinX(k) = Fix(mh.SumKabeKryoriY(k) / mh.SumKabeRyoY(k))
+        Next k
+        ' Torsion sums: each wall's amount times the square of its distance from the centre of
+        ' rigidity across the wall.
+        For i = 1 To mh.LineCount
+            k = Val(mh.CadData(i, 8))
+            If mh.CadData(i, 0) = 4 And k >= 1 And k <= 3 Then
+                f = Val(mh.CadData(i, 5))
+                If Val(mh.CadData(i, 2)) = Val(mh.CadData(i, 4)) Then
+                    r = Fix(f * Math.Abs(Val(mh.CadData(i, 3)) - Val(mh.CadData(i, 1))) * 10) / 100
+                    mh.SumKabeNejiriX(k) = mh.SumKabeNejiriX(k) + r * (Val(mh.CadData(i, 2)) - mh.GosinY(k)) ^ 2
+                ElseIf Val(mh.CadData(i, 1)) = Val(mh.CadData(i, 3)) Then
+                    r = Fix(f * Math.Abs(Val(mh.CadData(i, 4)) - Val(mh.CadData(i, 2))) * 10) / 100
+                    mh.SumKabeNejiriY(k) = mh.SumKabeNejiriY(k) + r * (Val(mh.CadData(i, 1)) - mh.GosinX(k)) ^ 2
+                End If
+            End If
+        Next i
+        For k = 1 To 3
+            mh.KyoyoHensinKyoriX(k) = 5000
+            mh.KyoyoHensinKyoriY(k) = 5000
+            If mh.SumKabeRyoX(k) = 0 Then
+                mh.DanryokuHankeiX(k) = 0
+            Else
+                mh.DanryokuHankeiX(k) = Fix(Math.Sqrt((mh.SumKabeNejiriX(k) + mh.SumKabeNejiriY(k)) / mh.SumKabeRyoX(k)))
+            End If
+            If mh.SumKabeRyoY(k) = 0 Then
+                mh.DanryokuHankeiY(k) = 0
+            Else
+                mh.DanryokuHankeiY(k) = Fix(Math.Sqrt((mh.SumKabeNejiriY(k) + mh.SumKabeNejiriX(k)) / mh.SumKabeRyoY(k)))
+            End If
+            mh.HensinKyoriX(k) = Math.Abs(mh.GosinY(k) - mh.JusinY(k))
+            mh.HensinKyoriY(k) = Math.Abs(mh.GosinX(k) - mh.JusinX(k))
+            If mh.DanryokuHankeiX(k) = 0 Then
+                If mh.MaxWidthY2(k) - mh.MaxWidthY1(k) = 0 Then
+                    mh.HensinRituX(k) = 0
+                Else
+                    mh.HensinRituX(k) = Fix((mh.HensinKyoriX(k) * 1000) / (mh.MaxWidthY2(k) - mh.MaxWidthY1(k))) / 1000
+                End If
+            Else
+                mh.HensinRituX(k) = Fix((mh.HensinKyoriX(k) * 1000) / mh.DanryokuHankeiX(k)) / 1000
+                mh.KyoyoHensinKyoriX(k) = Fix(mh.KyoyoHensinRitu * mh.DanryokuHankeiX(k))
+            End If
+            If mh.DanryokuHankeiY(k) = 0 Then
+                If mh.MaxWidthX2(k) - mh.MaxWidthX1(k) = 0 Then
+                    mh.HensinRituY(k) = 0
+                Else
+                    mh.HensinRituY(k) = Fix((mh.HensinKyoriY(k) * 1000) / (mh.MaxWidthX2(k) - mh.MaxWidthX1(k))) / 1000
+                End If
+            Else
+                mh.HensinRituY(k) = Fix((mh.HensinKyoriY(k) * 1000) / mh.DanryokuHankeiY(k)) / 1000
+                mh.KyoyoHensinKyoriY(k) = Fix(mh.KyoyoHensinRitu * mh.DanryokuHankeiY(k))
+            End If
+        Next k
+        mh.KabeRyoSanteiCHK = True
+    End Sub
+
+    ''' <summary>
+    ''' Floor detail rows of storeys 1 and 2 for the performance sheet: each quad floor (Kaku4
+    ''' number in column 9) that has dimension helper lines (CadData type 21, column 11 not 0) on
+    ''' the storey gets one row of kind 21 in Seino_YukaSyuturyokuData1/2 with the box of those
+    ''' lines (0 width, 1 depth in mm), its area in m² (2, cut to four decimals), the kind (3) and
+    ''' an empty note (4). Seino_YukaMaisu counts the rows, at most 20, and Seino_JUNYukaMenseki
+    ''' sums their areas.
+    ''' </summary>
+    Private Sub tmq()
+        Dim i, k, q, c As Integer
+        Dim x1, x2, y1, y2, a As Double
+        Dim tbl(,) As Object
+        For k = 1 To 2
+            mh.Seino_YukaMaisu(k) = 0
+            mh.Seino_JUNYukaMenseki(k) = 0
+            If k = 1 Then
+                tbl = mh.Seino_YukaSyuturyokuData1
+            Else
+                tbl = mh.Seino_YukaSyuturyokuData2
+            End If
+            For q = 1 To mh.Kaku4Count
+                c = 0
+                For i = 1 To mh.LineCount
+                    If mh.CadData(i, 0) = 21 And mh.CadData(i, 8) = k And mh.CadData(i, 9) = q And mh.CadData(i, 11) <> 0 Then
+                        c = c + 1
+                        If c = 1 Then
+                            x1 = Math.Min(Val(mh.CadData(i, 1)), Val(mh.CadData(i, 3))) : x2 = Math.Max(Val(mh.CadData(i, 1)), Val(mh.CadData(i, 3)))
+                            y1 = Math.Min(Val(mh.CadData(i, 2)), Val(mh.CadData(i, 4))) : y2 = Math.Max(Val(mh.CadData(i, 2)), Val(mh.CadData(i, 4)))
+                        Else
+                            x1 = Math.Min(x1, Math.Min(Val(mh.CadData(i, 1)), Val(mh.CadData(i, 3))))
+                            x2 = Math.Max(x2, Math.Max(Val(mh.CadData(i, 1)), Val(mh.CadData(i, 3))))
+                            y1 = Math.Min(y1, Math.Min(Val(mh.CadData(i, 2)), Val(mh.CadData(i, 4))))
+                            y2 = Math.Max(y2, Math.Max(Val(mh.CadData(i, 2)), Val(mh.CadData(i, 4))))
+                        End If
+                    End If
+                Next i
+                If c > 0 And mh.Seino_YukaMaisu(k) < 20 Then
+                    a = Fix((x2 - x1) * (y2 - y1) / 100) / 10000
+                    mh.Seino_YukaMaisu(k) = mh.Seino_YukaMaisu(k) + 1
+                    tbl(mh.Seino_YukaMaisu(k), 0) = x2 - x1
+                    tbl(mh.Seino_YukaMaisu(k), 1) = y2 - y1
+                    tbl(mh.Seino_YukaMaisu(k), 2) = a
+                    tbl(mh.Seino_YukaMaisu(k), 3) = 21
+                    tbl(mh.Seino_YukaMaisu(k), 4) = ""
+                    mh.Seino_JUNYukaMenseki(k) = mh.Seino_JUNYukaMenseki(k) + a
+                End If
+            Next q
+        Next k
+    End Sub
+
 End Class
