@@ -1629,7 +1629,8 @@ Partial Public Class maincad
     ''' <summary>
     ''' Floor areas of storeys 1 to 3 from the drawn floors: quads (CadData type 2), triangles
     ''' (type 5) and polygons (type 500), one figure per storey (column 8) and figure number (column
-    ''' 9). A quad takes the box of its edges; a triangle or polygon takes the points its rows start
+    ''' 9), and the attic rooms (type 10 with column 11 = 0, as tch reads them), which go to
+    ''' KoyauraMenseki and SumKoyauraMenseki. A quad or room takes the box of its edges; a triangle or polygon takes the points its rows start
     ''' at, in row order, as UpdateTakakuYukaData does. Coordinates are in mm and areas in m², cut
     ''' to four decimals. Each figure adds one row to YukaSyuturyokuData1-3 (0 width, 1 depth, 4
     ''' area, 5 type), its area to SumYukaMensekiB, SumYukaMenseki and 重床面積, and its first
@@ -1648,6 +1649,7 @@ Partial Public Class maincad
         Dim tbl(,) As Object
         For k = 1 To 3
             mh.SumYukaMenseki(k) = 0 : mh.SumYukaMensekiB(k) = 0 : mh.重床面積(k) = 0
+            mh.KoyauraMenseki(k) = 0 : mh.SumKoyauraMenseki(k) = 0
             mh.SumNX(k) = 0 : mh.SumNY(k) = 0
             mh.SumYukaMensekiSub(k) = 0 : mh.SumNXSub(k) = 0 : mh.SumNYSub(k) = 0
             mh.YukaMaisu(k) = 0
@@ -1657,7 +1659,12 @@ Partial Public Class maincad
         For i = 1 To mh.LineCount
             kind = Val(mh.CadData(i, 0))
             k = Val(mh.CadData(i, 8))
-            If (kind = 2 Or kind = 5 Or kind = 500) And k >= 1 And k <= 3 Then
+            If kind = 10 And mh.CadData(i, 11) = 0 Then
+                If k < 1 Or k > 3 Then GoTo NextFigure
+            ElseIf kind <> 2 And kind <> 5 And kind <> 500 Then
+                GoTo NextFigure
+            End If
+            If k >= 1 And k <= 3 Then
                 key = kind & "," & k & "," & mh.CadData(i, 9)
                 If done.Contains(key) = False Then
                     done.Add(key)
@@ -1674,7 +1681,7 @@ Partial Public Class maincad
                         End If
                     Next n
                     w = x2 - x1 : d = y2 - y1
-                    If kind = 2 Then
+                    If kind = 2 Or kind = 10 Then
                         a = w * d
                         sx = (x1 + x2) / 2 : sy = (y1 + y2) / 2
                     ElseIf c >= 3 Then
@@ -1697,6 +1704,13 @@ Partial Public Class maincad
                     a = Fix(a / 100) / 10000
                     mh.SumYukaMensekiB(k) = mh.SumYukaMensekiB(k) + a
                     mh.SumYukaMenseki(k) = mh.SumYukaMenseki(k) + a
+                    If kind = 10 Then
+                        ' An attic room counts in the totals with its attic area, not in the
+                        ' floor area 重床面積 nor in the moments.
+                        mh.KoyauraMenseki(k) = mh.KoyauraMenseki(k) + a
+                        mh.SumKoyauraMenseki(k) = mh.SumKoyauraMenseki(k) + a
+                        GoTo AddRow
+                    End If
                     mh.重床面積(k) = mh.重床面積(k) + a
                     mh.SumNX(k) = mh.SumNX(k) + a * sx / 1000
                     mh.SumNY(k) = mh.SumNY(k) + a * sy / 1000
@@ -1709,6 +1723,7 @@ Partial Public Class maincad
                         If y1 < mh.MaxWidthY1(k) Then mh.MaxWidthY1(k) = y1
                         If y2 > mh.MaxWidthY2(k) Then mh.MaxWidthY2(k) = y2
                     End If
+AddRow:
                     If mh.YukaMaisu(k) < 100 Then
                         mh.YukaMaisu(k) = mh.YukaMaisu(k) + 1
                         Select Case k
