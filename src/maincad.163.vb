@@ -400,10 +400,10 @@ L1:
                         tmu()
                     End If
                     If iqi = True Then
-                        tie()
+                        CadHyojiHanteiKeky2()
                         '床倍率計算【一般】
-                        tij()
-                        tpf()
+                        toe()
+                        ImgTypeCAD()
                         tom()
                         ton()
                     End If
@@ -457,9 +457,9 @@ L1:
                     toa()
                     tnz()
                 Else
-                    tph()
+                    top_()
                 End If
-                tjq()
+                tmt()
                 tpk()
                 tpi()
                 '建物建軸線
@@ -550,18 +550,18 @@ L1:
             tmx()
 
             If mh.WorkStyle = 33 Then
-                tij()
+                toe()
                 tou()
                 thu()
                 tng()
             Else
                 If irm = 0 Then
-                    tij()
+                    toe()
                     tou()
                     thu()
                     tlu()
                 ElseIf irm = 1 Then
-                    tij()
+                    toe()
                     tou()
                     thu()
                     tlu()
@@ -586,7 +586,7 @@ L1:
             End If
             tou()
             tht()
-            tov()
+            tom()
             If (mh.SumKabeRyoX(mh.Kaisu) > 0 Or mh.SumKabeRyoY(mh.Kaisu) > 0) And _
             mh.SumYukaMenseki(mh.Kaisu) > 0 Then
                 If 許容偏心距離表示ToolStripMenuItem.Checked = True And mh.SumKabeRyoX(mh.Kaisu) > 0 And mh.SumKabeRyoY(mh.Kaisu) > 0 Then
@@ -625,7 +625,7 @@ L1:
             tmx()
 
             If 床小屋裏床剛性入力時柱壁表示ToolStripMenuItem.Checked = True Then
-                tij()
+                toe()
                 tou()
             Else
                 tny()
@@ -991,4 +991,67 @@ L1:
         iqd = False
     End Sub
 
+
+    ''' <summary>
+    ''' Draws the floor outlines (CadData types 2, 5 and 500) of the current storey on the main
+    ''' board through linePrint, which styles them by WorkSentakuSyile and draws on myG.
+    ''' </summary>
+    Private Sub tnw()
+        myG = iny
+        linePrint()
+    End Sub
+
+    ''' <summary>
+    ''' Draws the solar-panel rooms (type 10, column 11 = 0, column 15 = 1) of the current storey
+    ''' on the main board through shinchikuPrint, which draws on myG. thj draws the ones with
+    ''' column 11 set.
+    ''' </summary>
+    Private Sub tnp()
+        myG = iny
+        shinchikuPrint()
+    End Sub
+
+    ''' <summary>
+    ''' Draws the area lines of MensekiData for the current storey on the main board through
+    ''' 面積区画枠描画, which draws on 描画Graphics.
+    ''' </summary>
+    Private Sub tnb()
+        描画Graphics = iny
+        面積区画枠描画()
+    End Sub
+
+    ''' <summary>
+    ''' Draws the column-load areas on the main board through DrawHasiraHutanArea, which draws on
+    ''' cadGraphics.
+    ''' </summary>
+    Private Sub tol()
+        cadGraphics = iny
+        DrawHasiraHutanArea()
+    End Sub
+
+    ''' <summary>
+    ''' Fills and outlines each triangle floor (type 5, number 1 to Kaku3Count in column 9) of the
+    ''' current storey in the colours tly uses for the polygon floors. A triangle needs its three
+    ''' rows; the start point of each row is a corner.
+    ''' </summary>
+    Private Sub tpi()
+        Dim i, j, n As Integer
+        Dim pp(2) As Point
+        Dim sBrush As New SolidBrush(ColorTranslator.FromOle(RGB(245, 255, 255)))
+        Dim sPen As New Pen(ColorTranslator.FromOle(RGB(150, 150, 150)))
+        If mh.LineCount = 0 Or mh.Kaku3Count = 0 Then Exit Sub
+        For i = 1 To mh.Kaku3Count
+            n = 0
+            For j = 1 To mh.LineCount
+                If mh.CadData(j, 9) = i And mh.CadData(j, 8) = mh.Kaisu And mh.CadData(j, 0) = 5 And n < 3 Then
+                    pp(n) = New Point(Int(Val(mh.CadData(j, 1))), Int(Val(mh.CadData(j, 2))))
+                    n = n + 1
+                End If
+            Next j
+            If n = 3 Then
+                iny.FillPolygon(sBrush, pp)
+                iny.DrawPolygon(sPen, pp)
+            End If
+        Next i
+    End Sub
 End Class

@@ -277,7 +277,7 @@ Partial Public Class maincad
                 Radio３階建.Checked = False
                 Radio２階建.Checked = True
             End If
-            tnv()  '金物チェック
+            tfv()  '金物チェック
 
             '2階建て２階床面積=0の時
             If iix = False And ((ma.mh.Kaidate = 0 And ma.mh.SumYukaMenseki(1) = 0) Or ((ma.mh.Kaidate = 1 And ma.mh.SumYukaMenseki(1) = 0) And ma.mh.SumYukaMenseki(2) = 0)) Then
@@ -419,7 +419,7 @@ Partial Public Class maincad
         End If
 
         ' Only reached when no early Exit Sub above was taken.
-        tft()
+        tfw()
 
     End Sub
     Private Sub tnu() '//軒の出チェック

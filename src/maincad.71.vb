@@ -1435,4 +1435,17 @@ TSugi2_1:
             System.Console.Beep()
         End If
     End Sub
+
+    ''' <summary>
+    ''' Marks the rows picked into imz (1 to ina) on the main board as thick magenta lines, the
+    ''' thick frame that DrawstyleChk asks for.
+    ''' </summary>
+    Private Sub tjp()
+        Dim i As Integer
+        Dim p As New Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
+        p.Width = 30
+        For i = 1 To ina
+            iny.DrawLine(p, CSng(Val(imz(i, 1))), CSng(Val(imz(i, 2))), CSng(Val(imz(i, 3))), CSng(Val(imz(i, 4))))
+        Next i
+    End Sub
 End Class

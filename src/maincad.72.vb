@@ -312,4 +312,57 @@ Partial Public Class maincad
 
     End Sub
 
+
+    ''' <summary>
+    ''' Draws the triangle floors picked into imz (type 5, renumbered 1 to ItijiKaku3Count in
+    ''' column 9) in the pink of tpl, from their three start points.
+    ''' </summary>
+    Private Sub tpj()
+        Dim i, j, n As Integer
+        Dim pp(2) As Point
+        Dim b As New SolidBrush(ColorTranslator.FromOle(RGB(255, 204, 255)))
+        Dim p As New Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
+        For i = 1 To ma.mh.ItijiKaku3Count
+            n = 0
+            For j = 1 To ina
+                If imz(j, 9) = i And imz(j, 8) = ma.mh.Kaisu And imz(j, 0) = 5 And n < 3 Then
+                    pp(n) = New Point(Int(Val(imz(j, 1))), Int(Val(imz(j, 2))))
+                    n = n + 1
+                End If
+            Next j
+            If n = 3 Then
+                iny.FillPolygon(b, pp)
+                iny.DrawPolygon(p, pp)
+            End If
+        Next i
+    End Sub
+
+    ''' <summary>
+    ''' Draws the polygon floors picked into imz (type 500, renumbered 1 to ItijiTakakuYukaCount in
+    ''' column 9) in the pink of tpl. As in tly, the start points are the corners in row order and a
+    ''' polygon needs 3 to 30 of them.
+    ''' </summary>
+    Private Sub tlz()
+        Dim i, j, n As Integer
+        Dim pp() As Point
+        Dim b As New SolidBrush(ColorTranslator.FromOle(RGB(255, 204, 255)))
+        Dim p As New Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
+        For i = 1 To ma.mh.ItijiTakakuYukaCount
+            n = 0
+            ReDim pp(29)
+            For j = 1 To ina
+                If imz(j, 9) = i And imz(j, 8) = ma.mh.Kaisu And imz(j, 0) = 500 Then
+                    If n = 30 Then GoTo NextArea
+                    pp(n) = New Point(Int(Val(imz(j, 1))), Int(Val(imz(j, 2))))
+                    n = n + 1
+                End If
+            Next j
+            If n > 2 Then
+                ReDim Preserve pp(n - 1)
+                iny.FillPolygon(b, pp)
+                iny.DrawPolygon(p, pp)
+            End If
+NextArea:
+        Next i
+    End Sub
 End Class

@@ -1022,7 +1022,7 @@ L20:
                     Group原点.Visible = True
                 End If
 
-                ' The scan below looks for any drawing line of type 4. tna runs only when such a
+                ' The scan below looks for any drawing line of type 4. 通り芯一括作成処理 runs only when such a
                 ' line exists and no axis lines exist yet.
                 iqc = False
                 If LineCount <> 0 Then
@@ -1032,7 +1032,7 @@ L20:
                     GoTo L2
 L1:
                     If SinCount = 0 Then
-                        tna()
+                        通り芯一括作成処理()
                         Button通り芯一括.ForeColor = Color.FromArgb(255, 0, 125, 0)
                         ToolTip1.SetToolTip(Button通り芯一括, Ml.ofq)
                         ToolTip2.SetToolTip(Button通り芯一括, Ml.ofq)
