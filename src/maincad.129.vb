@@ -140,7 +140,7 @@ Partial Public Class maincad
             If mh.JikuHyoji = 1 Or mh.JikuHyoji = 2 Then
                 Call tct()
                 Call tcv()
-                ' iqd is cleared at the end of every redraw, so setting it suppresses tev or tew
+                ' iqd is cleared at the end of every redraw, so setting it suppresses tev
                 ' for the next redraw only.
                 If iqd = False Then
                     Call tev()
@@ -149,7 +149,7 @@ Partial Public Class maincad
                 Call ten()
             ElseIf mh.JikuHyoji = 3 Then
                 If iqd = False Then
-                    Call tew()
+                    Call tev()
                 End If
                 Call tcu()
                 Call tcw()
@@ -355,4 +355,109 @@ Partial Public Class maincad
         End If
     End Sub
 
+
+    ''' <summary>
+    ''' Rebuilds the frame cells in imz for the grid line that JikuHyoji 1 (the X line chosen by
+    ''' YTori) or 2 (the Y line chosen by XTori) shows, and draws each through tcy. A cell is a
+    ''' bearing wall (type 4) or partial wall (type 41) of storey 1 to 3 whose two ends lie within
+    ''' SakuzuGosa of the line. Only the first matching grid line is used, as in tct.
+    ''' </summary>
+    Private Sub tcv()
+        Dim i, j, k As Integer
+        Dim p As Double
+        ina = 0
+        For i = 1 To mh.SinCount
+            If mh.JikuHyoji = 1 And mh.SinData(i, 0) = 2 And mh.SinData(i, 9) = mh.YTori Then
+                p = Val(mh.SinData(i, 2))
+                For j = 1 To mh.LineCount
+                    k = Val(mh.CadData(j, 8))
+                    If (mh.CadData(j, 0) = 4 Or mh.CadData(j, 0) = 41) And k >= 1 And k <= 3 And ina < 1000 Then
+                        If Math.Abs(Val(mh.CadData(j, 2)) - p) <= mh.SakuzuGosa And Math.Abs(Val(mh.CadData(j, 4)) - p) <= mh.SakuzuGosa Then
+                            軸組セル追加(j, k, Val(mh.CadData(j, 1)), Val(mh.CadData(j, 3)))
+                        End If
+                    End If
+                Next j
+                Exit For
+            ElseIf mh.JikuHyoji = 2 And mh.SinData(i, 0) = 1 And mh.SinData(i, 9) = mh.XTori Then
+                p = Val(mh.SinData(i, 1))
+                For j = 1 To mh.LineCount
+                    k = Val(mh.CadData(j, 8))
+                    If (mh.CadData(j, 0) = 4 Or mh.CadData(j, 0) = 41) And k >= 1 And k <= 3 And ina < 1000 Then
+                        If Math.Abs(Val(mh.CadData(j, 1)) - p) <= mh.SakuzuGosa And Math.Abs(Val(mh.CadData(j, 3)) - p) <= mh.SakuzuGosa Then
+                            軸組セル追加(j, k, Val(mh.CadData(j, 2)), Val(mh.CadData(j, 4)))
+                        End If
+                    End If
+                Next j
+                Exit For
+            End If
+        Next i
+    End Sub
+
+    ''' <summary>
+    ''' Same as tcv for the slanted frame line NTori: the walls whose two ends lie within
+    ''' SakuzuGosa of the line through NanameSinData(NTori, 1..4) become cells, placed along X
+    ''' (column 1) when NanameSinData(NTori, 0) is 3 and along Y (column 2) when it is 4, as tcu
+    ''' places the frame.
+    ''' </summary>
+    Private Sub tcw()
+        Dim j, k, c As Integer
+        Dim x1, y1, x2, y2, L As Double
+        ina = 0
+        If mh.NanameSinData(mh.NTori, 0) = 3 Then
+            c = 1
+        ElseIf mh.NanameSinData(mh.NTori, 0) = 4 Then
+            c = 2
+        Else
+            Exit Sub
+        End If
+        x1 = Val(mh.NanameSinData(mh.NTori, 1)) : y1 = Val(mh.NanameSinData(mh.NTori, 2))
+        x2 = Val(mh.NanameSinData(mh.NTori, 3)) : y2 = Val(mh.NanameSinData(mh.NTori, 4))
+        L = Math.Sqrt((x2 - x1) ^ 2 + (y2 - y1) ^ 2)
+        If L = 0 Then Exit Sub
+        For j = 1 To mh.LineCount
+            k = Val(mh.CadData(j, 8))
+            If (mh.CadData(j, 0) = 4 Or mh.CadData(j, 0) = 41) And k >= 1 And k <= 3 And ina < 1000 Then
+                ' Distance of each end from the line, by the cross product over the line length.
+                If Math.Abs((x2 - x1) * (Val(mh.CadData(j, 2)) - y1) - (y2 - y1) * (Val(mh.CadData(j, 1)) - x1)) / L <= mh.SakuzuGosa And _
+                   Math.Abs((x2 - x1) * (Val(mh.CadData(j, 4)) - y1) - (y2 - y1) * (Val(mh.CadData(j, 3)) - x1)) / L <= mh.SakuzuGosa Then
+                    軸組セル追加(j, k, Val(mh.CadData(j, c)), Val(mh.CadData(j, c + 2)))
+                End If
+            End If
+        Next j
+    End Sub
+
+    ''' <summary>
+    ''' Adds CadData row j of storey k as the next frame cell in imz and draws it with tcy. Column
+    ''' 0 keeps the row, columns 1 to 4 the box in the elevation (a1 to a2 along the line, and up
+    ''' from the sill at 500, 3300 or 6300 to the beam at 3000, 6000 or 9000 where the frame view
+    ''' draws the storeys), and columns 5 to 15 are copied from the row, so that sub_bord_MouseUp
+    ''' finds the wall under a click and tcy draws its specification.
+    ''' </summary>
+    Private Sub 軸組セル追加(ByVal j As Integer, ByVal k As Integer, ByVal a1 As Double, ByVal a2 As Double)
+        Dim c As Integer
+        ina = ina + 1
+        imz(ina, 0) = j
+        imz(ina, 1) = Math.Min(a1, a2)
+        imz(ina, 3) = Math.Max(a1, a2)
+        If k = 1 Then
+            imz(ina, 2) = 500
+        Else
+            imz(ina, 2) = (k - 1) * 3000 + 300
+        End If
+        imz(ina, 4) = k * 3000
+        For c = 5 To 15
+            imz(ina, c) = mh.CadData(j, c)
+        Next c
+        inb = ina
+        tcy()
+    End Sub
+
+    ''' <summary>
+    ''' Brings the wall amounts up to date when the frame view is redrawn, as the main redraw does
+    ''' for the plan: tpb for the bearing walls, then tpa for the partial walls and the totals.
+    ''' </summary>
+    Private Sub tev()
+        tpb()
+        tpa()
+    End Sub
 End Class
