@@ -1629,14 +1629,15 @@ Partial Public Class maincad
     ''' <summary>
     ''' Floor areas of storeys 1 to 3 from the drawn floors: quads (CadData type 2), triangles
     ''' (type 5) and polygons (type 500), one figure per storey (column 8) and figure number (column
-    ''' 9), and the attic rooms (type 10 with column 11 = 0, as tch reads them), which go to
-    ''' KoyauraMenseki and SumKoyauraMenseki. A quad or room takes the box of its edges; a triangle or polygon takes the points its rows start
-    ''' at, in row order, as UpdateTakakuYukaData does. Coordinates are in mm and areas in m², cut
-    ''' to four decimals. Each figure adds one row to YukaSyuturyokuData1-3 (0 width, 1 depth, 4
-    ''' area, 5 type), its area to SumYukaMensekiB, SumYukaMenseki and 重床面積, and its first
-    ''' moment (area × centre in m) to SumNX/SumNY. A storey's totals are also its share (the Sub
-    ''' arrays) in the storey below. The extent of each storey goes to MaxWidthX1..Y2, and tpg then
-    ''' places the centres of gravity.
+    ''' 9). The attic rooms (type 10 with column 11 = 0, as tch reads them) go to KoyauraMenseki
+    ''' and SumKoyauraMenseki instead of 重床面積, and their highest attic height (column 5) to
+    ''' MaxKoyaTakasa. A quad or room takes the box of its edges; a triangle or polygon takes the
+    ''' points its rows start at, in row order, as UpdateTakakuYukaData does. Coordinates are in
+    ''' mm and areas in m², cut to four decimals. Each figure adds one row to YukaSyuturyokuData1-3
+    ''' (0 width, 1 depth, 4 area, 5 type) and its area to SumYukaMensekiB and SumYukaMenseki; a
+    ''' floor also adds its first moment (area × centre in m) to SumNX/SumNY. A storey's totals are
+    ''' also its share (the Sub arrays) in the storey below. The extent of each storey goes to
+    ''' MaxWidthX1..Y2, and tpg then places the centres of gravity.
     ''' </summary>
     Private Sub toy()
         Dim i, n, k, c, kind As Integer
@@ -1649,7 +1650,7 @@ Partial Public Class maincad
         Dim tbl(,) As Object
         For k = 1 To 3
             mh.SumYukaMenseki(k) = 0 : mh.SumYukaMensekiB(k) = 0 : mh.重床面積(k) = 0
-            mh.KoyauraMenseki(k) = 0 : mh.SumKoyauraMenseki(k) = 0
+            mh.KoyauraMenseki(k) = 0 : mh.SumKoyauraMenseki(k) = 0 : mh.MaxKoyaTakasa(k) = 0
             mh.SumNX(k) = 0 : mh.SumNY(k) = 0
             mh.SumYukaMensekiSub(k) = 0 : mh.SumNXSub(k) = 0 : mh.SumNYSub(k) = 0
             mh.YukaMaisu(k) = 0
@@ -1709,6 +1710,8 @@ Partial Public Class maincad
                         ' floor area 重床面積 nor in the moments.
                         mh.KoyauraMenseki(k) = mh.KoyauraMenseki(k) + a
                         mh.SumKoyauraMenseki(k) = mh.SumKoyauraMenseki(k) + a
+                        ' The room's attic height (column 5) sets the storey's highest one.
+                        If Val(mh.CadData(i, 5)) > Val(mh.MaxKoyaTakasa(k)) Then mh.MaxKoyaTakasa(k) = Val(mh.CadData(i, 5))
                         GoTo AddRow
                     End If
                     mh.重床面積(k) = mh.重床面積(k) + a
