@@ -67,7 +67,655 @@ Partial Public Class maincad
     End Sub
 #Region "保存処理thebgin-@THE END"
 #Region "設計概要書の内容を保存処理 @the bgin"
+    ''' <summary>
+    ''' Writes the project to the file FileName in the folder iqk names (2: the fallback folder
+    ''' TaihiDRIVE, any other value: the data folder DATADRIVE). With no folder or no name yet, the
+    ''' name is asked for; the autosave timer (iok True) asks nothing and writes nothing then.
+    ''' The file is the two Object(36000) arrays wData and wXY written with FilePut, in the slots
+    ''' tgy reads (wData(0) is the tag ml.ooi, wData(1) the version read from its 4th character
+    ''' on), plus the slots only tgx reads: MensekiData at wXY(21000..22019) and each part of the
+    ''' fields tgy keeps ml.nko-joined at wXY(23000..23107). HozonCHK is left as it is.
+    ''' </summary>
     Public Sub savefileALL()
+        Dim wData(36000), wXY(36000) As Object
+        Dim wFolder As String
+        Dim wFile As String
+        Dim i, j As Integer
+
+        If iqk = 2 Then
+            wFolder = TaihiDRIVE
+        Else
+            wFolder = DATADRIVE
+        End If
+        If wFolder = "" Or FileName = "" Then
+            If iok = True Then Exit Sub
+            If 保存ファイル名選択() = False Then Exit Sub
+            wFolder = DATADRIVE
+        End If
+        wFile = Path.Combine(wFolder, FileName)
+
+        ' The overview boxes are taken into Komoku first, as the overview setting does.
+        Komoku(0) = Text工事名称.Text
+        Komoku(1) = Text設計郵便.Text
+        Komoku(2) = Text設計住所１.Text
+        Komoku(3) = Text設計事名１.Text
+        Komoku(4) = Text設計氏名.Text
+        Komoku(5) = Text設計電話.Text
+        Komoku(6) = Text設計事登録.Text
+        Komoku(7) = Text設計資格.Text
+        Komoku(8) = Text工事場所.Text
+        Komoku(9) = Text提出年月日.Text
+        Komoku(10) = Text設計住所２.Text
+        Komoku(11) = Text設計事名２.Text
+
+        wData(0) = ml.ooi
+        wData(1) = Space(3) & Str(2.75)
+        wData(8) = Komoku(10)
+        wData(9) = Komoku(11)
+        For i = 0 To 9
+            wData(i + 10) = Komoku(i)
+        Next i
+        wData(22) = Kaidate
+        wData(23) = JibanSyurui
+        wData(24) = JibanBairitu
+        wData(25) = HuatuRyoku
+        wData(26) = LineCount
+        wData(27) = Kaku4Count
+        wData(28) = SinCount
+        wData(29) = XSinCount
+        wData(30) = YSinCount
+        wData(31) = GRID
+        wData(32) = MensekiCHK
+        wData(33) = KyoyoHensinRitu
+        wData(34) = JusokuCOUNT
+        wData(35) = If(JusokuChk, 1, 0)
+        wData(36) = OmomiChk
+        wData(38) = YukaGoseiCount
+        wData(39) = YukaKukakuCount
+        wData(41) = KanaKanriCHK
+        wData(42) = ""
+        wData(67) = ""
+        For i = 0 To 10
+            If KanaKanriCHK Then
+                wData(42) = wData(42) & Kanamono(i)
+            Else
+                wData(42) = wData(42) & Kanamono1(i)
+            End If
+            wData(67) = wData(67) & KanaITIRAN(3, i)
+            If i < 10 Then
+                wData(42) = wData(42) & ml.nko
+                wData(67) = wData(67) & ml.nko
+            End If
+            wXY(23000 + i) = Kanamono(i)
+            wXY(23020 + i) = Kanamono1(i)
+            wXY(23040 + i) = KanaITIRAN(3, i)
+        Next i
+        wData(43) = UtinoriTakasa(0) & ml.nko & UtinoriTakasa(1) & ml.nko & UtinoriTakasa(2)
+        For i = 0 To 2
+            wXY(23060 + i) = UtinoriTakasa(i)
+        Next i
+        wData(44) = JUNTAITakasa(0)
+        For i = 0 To 6
+            If i > 0 Then wData(44) = wData(44) & ml.nko & JUNTAITakasa(i)
+            wXY(23070 + i) = JUNTAITakasa(i)
+        Next i
+        wData(45) = ""
+        For i = 0 To 5
+            If i > 0 Then wData(45) = wData(45) & ml.nko
+            wData(45) = wData(45) & MenZaiSeino(i, 0) & ml.nko & MenZaiSeino(i, 1)
+            wXY(23080 + i * 2) = MenZaiSeino(i, 0)
+            wXY(23081 + i * 2) = MenZaiSeino(i, 1)
+        Next i
+        ' The loader reads ml.kjj as off for these three and ml.mxc as on for the others.
+        wData(46) = If(TutinuriKABEChk, ml.mxc, ml.kjj)
+        wData(48) = If(NSUJIKAICHK, ml.mxc, ml.kjj)
+        wData(49) = If(TantyuKeisanCHK, ml.mxc, ml.kjj)
+        wData(50) = If(Miman900Chk, ml.mxc, ml.kjj)
+        For i = 0 To 2
+            For j = 0 To 3
+                wData(51 + i * 10 + j) = KakuSunpo(i, j)
+            Next j
+        Next i
+        For i = 0 To 2
+            wData(57 + i) = KaiTakasa(i)
+        Next i
+        wData(70) = If(Tekkin9Chk, ml.mxc, ml.kjj)
+        ' Slots 71 and 72 are also the loader's KakuSunpo(2, 0) and (2, 1); the counts are kept.
+        wData(71) = TakakuYukaCount
+        wData(72) = Kaku3Count
+        wData(75) = If(DFRenkabe, ml.mxc, ml.kjj)
+        For i = 0 To 2
+            wData(81 + i) = MitukeMensekiX(i + 1)
+            wData(91 + i) = MitukeMensekiY(i + 1)
+            wData(101 + i) = JisinRyoku(i + 1)
+        Next i
+        For i = 0 To 3
+            For j = 0 To 3
+                wData(111 + i * 4 + j) = TakakuMenseki(i, j)
+            Next j
+            For j = 0 To 1
+                wData(131 + i * 2 + j) = HituyoKabe1P4X(i, j)
+                wData(141 + i * 2 + j) = HituyoKabe1P4Y(i, j)
+                wData(151 + i * 2 + j) = JusokuRituX(i, j)
+                wData(161 + i * 2 + j) = JusokuRituY(i, j)
+                wData(171 + i * 2 + j) = JusokuKabeRitu(i, j)
+            Next j
+        Next i
+        For i = 1 To 1000
+            For j = 0 To 15
+                wData(180 + i * 20 + j) = CadData(i, j)
+            Next j
+        Next i
+        For i = 1 To 100
+            For j = 0 To 19
+                wData(21980 + i * 20 + j) = SinData(i, j)
+            Next j
+            For j = 20 To 29
+                wData(30000 + i * 10 + j) = SinData(i, j)
+            Next j
+        Next i
+        For i = 1 To 200
+            For j = 0 To 10
+                wData(25000 + i * 20 + j) = JusokuData(i, j)
+            Next j
+        Next i
+
+        wXY(0) = DxfDataXcount
+        wXY(1) = DxfWidthX(0)
+        wXY(2) = DxfWidthX(1)
+        wXY(3) = DxfHeightX(0)
+        wXY(4) = DxfHeightX(1)
+        wXY(10) = DxfDataYcount
+        wXY(11) = DxfWidthY(0)
+        wXY(12) = DxfWidthY(1)
+        wXY(13) = DxfHeightY(0)
+        wXY(14) = DxfHeightY(1)
+        For i = 1 To 1000
+            For j = 0 To 9
+                wXY(100 + i * 10 + j) = DxfDataX(i, j)
+                wXY(10200 + i * 10 + j) = DxfDataY(i, j)
+            Next j
+        Next i
+        wXY(21000) = MensekiCount
+        For i = 0 To 100
+            For j = 0 To 9
+                wXY(21010 + i * 10 + j) = MensekiData(i, j)
+            Next j
+        Next i
+        wXY(34000) = NanameSinCount
+        For i = 1 To 20
+            For j = 0 To 9
+                wXY(34000 + i * 10 + j) = NanameSinData(i, j)
+            Next j
+        Next i
+        For i = 0 To 19
+            For j = 0 To 9
+                wXY(34500 + i * 10 + j) = KabeYoso(i, j)
+            Next j
+            For j = 10 To 19
+                wXY(34700 + i * 10 + j) = KabeYoso(i, j)
+            Next j
+        Next i
+        wXY(35100) = XJikumei
+        wXY(35101) = YJikumei
+        wXY(35102) = SinGenten
+        wXY(35103) = If(任意軸名ToolStripMenuItem.Checked, ml.mxc, ml.kjj)
+        wXY(35110) = If(L1HasiraCHK, ml.mxc, ml.kjj)
+        wXY(35111) = If(TutiKABEBairituChk, ml.mxc, ml.kjj)
+        For i = 0 To 4
+            wXY(35121 + i * 2) = TokuYukaSiyo(i, 0)
+            wXY(35122 + i * 2) = TokuYukaSiyo(i, 1)
+        Next i
+        wXY(35500) = DanperName
+        wXY(35501) = DanperBairitu
+        wXY(35502) = DanperUMUchk
+        wXY(35503) = DanperBairitu1
+        wXY(35510) = YaneYukaJuryo(4) & ml.nko & YaneYukaJuryo(5) & ml.nko & YaneYukaJuryo(6) & ml.nko & YaneYukaJuryo(7)
+        For i = 4 To 7
+            wXY(23100 + i) = YaneYukaJuryo(i)
+        Next i
+        wXY(35519) = If(TyokuKaberituMensekiChk, ml.mxc, ml.kjj)
+        For i = 0 To 3
+            For j = 0 To 3
+                wXY(35520 + i * 10 + j) = MaxKaberituMenseki(i, j)
+            Next j
+        Next i
+        wXY(35590) = If(TyokuYukaMensekiChk, ml.mxc, ml.kjj)
+        wXY(35592) = If(YukamensekiKoryoChk, ml.mxc, ml.kjj)
+        For i = 1 To 3
+            wXY((i - 1) * 10 + 35600) = TyokuYukaMenseki(i)
+            wXY((i - 1) * 10 + 35601) = TyokuBalMenseki(i)
+            wXY((i - 1) * 10 + 35602) = TyokuKoyaMenseki(i)
+            wXY((i - 1) * 10 + 35603) = TyokuOHMenseki(i)
+            wXY((i - 1) * 10 + 35604) = TyokuPochMenseki(i)
+            wXY((i - 1) * 10 + 35605) = TyokuHukiMenseki(i)
+            wXY((i - 1) * 10 + 35606) = TyokuKoryoMenseki(i)
+            wXY((i - 1) * 10 + 35607) = TyokuSinseiMenseki(i)
+            wXY((i - 1) * 10 + 35608) = TyokuKoryoHoseiMenseki(i)
+        Next i
+        For i = 0 To 4
+            For j = 0 To 4
+                wXY(35700 + i * 10 + j) = KyokaiData(i, j)
+            Next j
+        Next i
+
+        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
+        Try
+            If File.Exists(wFile) Then File.Delete(wFile)
+            iqa = FreeFile()
+            FileOpen(iqa, wFile, OpenMode.Binary, OpenAccess.Write)
+            FilePut(iqa, wData)
+            FilePut(iqa, wXY)
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, ml.msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        Finally
+            FileClose(iqa)
+            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Asks for the name to save the project under, starting in the folder the open dialog
+    ''' starts in. The answer becomes DATADRIVE and FileName; False when the dialog is cancelled.
+    ''' </summary>
+    Private Function 保存ファイル名選択() As Boolean
+        Dim wName As String
+        Using dlg As New SaveFileDialog
+            dlg.Filter = ml.omt
+            dlg.OverwritePrompt = True
+            If DATADRIVE <> "" And Directory.Exists(DATADRIVE) Then
+                dlg.InitialDirectory = DATADRIVE
+            ElseIf Directory.Exists(KihonFolder) Then
+                dlg.InitialDirectory = KihonFolder
+            Else
+                dlg.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.MyDocuments
+            End If
+            dlg.FileName = FileName
+            If dlg.ShowDialog() <> Windows.Forms.DialogResult.OK Then
+                Return False
+            End If
+            wName = dlg.FileName
+        End Using
+        ' A name without the project extension gets it.
+        If LCase(Strings.Right(wName, 4)) <> ml.nou Then
+            wName = wName & ml.nou
+        End If
+        DATADRIVE = Path.GetDirectoryName(wName)
+        FileName = Path.GetFileName(wName)
+        If FormNameChk = True Then
+            Me.Text = ml.nps() & FileName
+        End If
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Loads a project file written by savefileALL. FileChk picks the file as in tgy: 110 the first
+    ''' ListBox1 item, 111 RirekiName, any other value iqh or the open dialog's file. A file whose
+    ''' wData(0) is not ml.ooi is refused with ErrorMessage08, and any error while reading starts a
+    ''' new project, as in tgy.
+    ''' </summary>
+    Private Sub tgx()
+        Dim wData(36000), wXY(36000) As Object
+        Dim wFile As String
+        Dim i, j As Integer
+
+        On Error GoTo ERRR_EXIT
+
+        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
+        If FileChk = 110 Then
+            wFile = ListBox1.Items(0).ToString
+        ElseIf FileChk = 111 Then
+            wFile = RirekiName
+        ElseIf iqh <> "" Then
+            wFile = iqh
+        Else
+            wFile = OpenFileDialog1.FileName
+        End If
+        If Dir(wFile) = "" Then
+            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+            System.Windows.Forms.MessageBox.Show(ml.ErrorMessage02, ml.msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
+        iqa = FreeFile()
+        FileOpen(iqa, wFile, OpenMode.Binary, OpenAccess.Read, OpenShare.Default, -1)
+        FileGet(iqa, wData)
+        FileGet(iqa, wXY)
+        FileClose(iqa)
+        If wData(0) <> ml.ooi Then
+            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+            MessageBox.Show(ml.ErrorMessage08, ml.msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+            ioj = True
+            Call FileNew()
+            ioj = False
+            Exit Sub
+        End If
+
+        GroupBox49.Visible = False
+        Group壁率比面積.Visible = False
+        Panel設計概要.Visible = False
+        iix = True
+
+        Komoku(10) = wData(8)
+        Komoku(11) = wData(9)
+        For i = 0 To 9
+            Komoku(i) = wData(i + 10)
+        Next i
+        Kaidate = wData(22)
+        JibanSyurui = wData(23)
+        JibanBairitu = wData(24)
+        HuatuRyoku = wData(25)
+        LineCount = CInt(wData(26))
+        Kaku4Count = CInt(wData(27))
+        SinCount = CInt(wData(28))
+        XSinCount = CInt(wData(29))
+        YSinCount = CInt(wData(30))
+        GRID = CSng(wData(31))
+        MensekiCHK = wData(32)
+        KyoyoHensinRitu = wData(33)
+        JusokuCOUNT = wData(34)
+        JusokuChk = (wData(35) = 1)
+        OmomiChk = wData(36)
+        YukaGoseiCount = wData(38)
+        YukaKukakuCount = wData(39)
+        KanaKanriCHK = CBool(wData(41))
+        For i = 0 To 10
+            Kanamono(i) = wXY(23000 + i)
+            Kanamono1(i) = wXY(23020 + i)
+            KanaITIRAN(3, i) = wXY(23040 + i)
+            If KanaKanriCHK = False Then
+                KanaITIRAN(0, i) = KanaITIRAN(3, i)
+            End If
+        Next i
+        For i = 0 To 2
+            UtinoriTakasa(i) = Val(wXY(23060 + i))
+        Next i
+        For i = 0 To 6
+            JUNTAITakasa(i) = Val(wXY(23070 + i))
+        Next i
+        For i = 0 To 5
+            MenZaiSeino(i, 0) = wXY(23080 + i * 2)
+            MenZaiSeino(i, 1) = Val(wXY(23081 + i * 2))
+        Next i
+        For i = 0 To 2
+            KaiTakasa(i) = Val(wData(57 + i))
+        Next i
+        TutinuriKABEChk = (wData(46) <> ml.kjj)
+        NSUJIKAICHK = (wData(48) <> ml.kjj)
+        TantyuKeisanCHK = (wData(49) <> ml.kjj)
+        Miman900Chk = (wData(50) = ml.mxc)
+        Tekkin9Chk = (wData(70) = ml.mxc)
+        If wData(75) = ml.mxc Then
+            DFRenkabe = True
+        ElseIf wData(75) = ml.kjj Then
+            DFRenkabe = False
+        End If
+        壁倍率05を土塗壁ToolStripMenuItem.Checked = TutinuriKABEChk
+        For i = 0 To 2
+            For j = 0 To 3
+                KakuSunpo(i, j) = wData(51 + i * 10 + j)
+            Next j
+        Next i
+        TakakuYukaCount = wData(71)
+        Kaku3Count = wData(72)
+        For i = 0 To 2
+            MitukeMensekiX(i + 1) = wData(81 + i)
+            MitukeMensekiY(i + 1) = wData(91 + i)
+            JisinRyoku(i + 1) = wData(101 + i)
+        Next i
+        For i = 0 To 3
+            For j = 0 To 3
+                TakakuMenseki(i, j) = wData(111 + i * 4 + j)
+            Next j
+            For j = 0 To 1
+                HituyoKabe1P4X(i, j) = wData(131 + i * 2 + j)
+                HituyoKabe1P4Y(i, j) = wData(141 + i * 2 + j)
+                JusokuRituX(i, j) = wData(151 + i * 2 + j)
+                JusokuRituY(i, j) = wData(161 + i * 2 + j)
+                JusokuKabeRitu(i, j) = wData(171 + i * 2 + j)
+            Next j
+        Next i
+        For i = 1 To 1000
+            For j = 0 To 15
+                CadData(i, j) = wData(180 + i * 20 + j)
+            Next j
+        Next i
+        For i = 1 To 100
+            For j = 0 To 19
+                SinData(i, j) = wData(21980 + i * 20 + j)
+            Next j
+            For j = 20 To 29
+                SinData(i, j) = wData(30000 + i * 10 + j)
+            Next j
+        Next i
+        DFSinCount = SinCount
+        For i = 1 To 200
+            For j = 0 To 10
+                JusokuData(i, j) = wData(25000 + i * 20 + j)
+            Next j
+        Next i
+
+        DxfDataXcount = wXY(0)
+        DxfWidthX(0) = wXY(1)
+        DxfWidthX(1) = wXY(2)
+        DxfHeightX(0) = wXY(3)
+        DxfHeightX(1) = wXY(4)
+        DxfDataYcount = wXY(10)
+        DxfWidthY(0) = wXY(11)
+        DxfWidthY(1) = wXY(12)
+        DxfHeightY(0) = wXY(13)
+        DxfHeightY(1) = wXY(14)
+        For i = 1 To 1000
+            For j = 0 To 9
+                DxfDataX(i, j) = wXY(100 + i * 10 + j)
+                DxfDataY(i, j) = wXY(10200 + i * 10 + j)
+            Next j
+        Next i
+        MensekiCount = Val(wXY(21000))
+        For i = 0 To 100
+            For j = 0 To 9
+                MensekiData(i, j) = wXY(21010 + i * 10 + j)
+            Next j
+        Next i
+        NanameSinCount = Val(wXY(34000))
+        For i = 1 To 20
+            For j = 0 To 9
+                NanameSinData(i, j) = wXY(34000 + i * 10 + j)
+            Next j
+        Next i
+        For i = 0 To 19
+            For j = 0 To 9
+                KabeYoso(i, j) = wXY(34500 + i * 10 + j)
+            Next j
+            For j = 10 To 19
+                KabeYoso(i, j) = wXY(34700 + i * 10 + j)
+            Next j
+        Next i
+        XJikumei = Val(wXY(35100))
+        YJikumei = Val(wXY(35101))
+        SinGenten = Val(wXY(35102))
+        ' As in tgy, the axis-name choice is taken only when it is ml.mxc or ml.kjj.
+        If wXY(35103) = ml.mxc Or wXY(35103) = ml.kjj Then
+            任意軸名ToolStripMenuItem.Checked = (wXY(35103) = ml.mxc)
+            環境設定内容ToolStripMenuItem.Checked = Not 任意軸名ToolStripMenuItem.Checked
+            デフォルトToolStripMenuItem.Checked = False
+        End If
+        L1HasiraCHK = (wXY(35110) = ml.mxc)
+        Ｌ１１０ToolStripMenuItem.Checked = L1HasiraCHK
+        Ｌ１１２ToolStripMenuItem.Checked = Not L1HasiraCHK
+        TutiKABEBairituChk = (wXY(35111) = ml.mxc)
+        土塗壁倍率を１０以上ToolStripMenuItem.Checked = TutiKABEBairituChk
+        For i = 0 To 4
+            TokuYukaSiyo(i, 0) = wXY(35121 + i * 2)
+            TokuYukaSiyo(i, 1) = wXY(35122 + i * 2)
+        Next i
+        DanperName = wXY(35500)
+        DanperBairitu = Val(wXY(35501))
+        DanperUMUchk = CBool(wXY(35502))
+        DanperBairitu1 = Val(wXY(35503))
+        For i = 4 To 7
+            YaneYukaJuryo(i) = Val(wXY(23100 + i))
+        Next i
+        TyokuKaberituMensekiChk = (wXY(35519) = ml.mxc)
+        For i = 0 To 3
+            For j = 0 To 3
+                MaxKaberituMenseki(i, j) = wXY(35520 + i * 10 + j)
+            Next j
+        Next i
+        TyokuYukaMensekiChk = (wXY(35590) = ml.mxc)
+        YukamensekiKoryoChk = (wXY(35592) = ml.mxc)
+        For i = 1 To 3
+            TyokuYukaMenseki(i) = wXY((i - 1) * 10 + 35600)
+            TyokuBalMenseki(i) = wXY((i - 1) * 10 + 35601)
+            TyokuKoyaMenseki(i) = wXY((i - 1) * 10 + 35602)
+            TyokuOHMenseki(i) = wXY((i - 1) * 10 + 35603)
+            TyokuPochMenseki(i) = wXY((i - 1) * 10 + 35604)
+            TyokuHukiMenseki(i) = wXY((i - 1) * 10 + 35605)
+            TyokuKoryoMenseki(i) = wXY((i - 1) * 10 + 35606)
+            TyokuSinseiMenseki(i) = wXY((i - 1) * 10 + 35607)
+            TyokuKoryoHoseiMenseki(i) = wXY((i - 1) * 10 + 35608)
+        Next i
+        For i = 0 To 4
+            For j = 0 To 4
+                KyokaiData(i, j) = wXY(35700 + i * 10 + j)
+            Next j
+        Next i
+        If KyokaiData(1, 0) = 1000 Then
+            表示座標範囲線削除ToolStripMenuItem.Enabled = True
+            表示座標範囲線表示ToolStripMenuItem.Checked = True
+        End If
+
+        ' The main window shows what was read, as tgy shows it.
+        If FormNameChk = False Then
+            Me.Text = ml.nps & Komoku(0)
+        Else
+            Me.Text = ml.nps & FileName
+        End If
+        Text工事名称.Text = Komoku(0)
+        Text設計郵便.Text = Komoku(1)
+        Text設計住所１.Text = Komoku(2)
+        Text設計事名１.Text = Komoku(3)
+        Text設計氏名.Text = Komoku(4)
+        Text設計電話.Text = Komoku(5)
+        Text設計事登録.Text = Komoku(6)
+        Text設計資格.Text = Komoku(7)
+        Text工事場所.Text = Komoku(8)
+        Text提出年月日.Text = Komoku(9)
+        Text設計住所２.Text = Komoku(10)
+        Text設計事名２.Text = Komoku(11)
+        Text単位グリッド.Text = CStr(GRID)
+        List風圧.SelectedIndex = List風圧.FindStringExact(CStr(HuatuRyoku))
+        If Kaidate = 0 Then Radio平家建.Checked = True
+        If Kaidate = 1 Then Radio２階建.Checked = True
+        If Kaidate = 2 Then Radio３階建.Checked = True
+        If JibanSyurui = 0 Then
+            Text１種地盤.Text = Format(JibanBairitu, ml.kfa)
+            Radio１種地盤.Checked = True
+        ElseIf JibanSyurui = 1 Then
+            Text２種地盤.Text = Format(JibanBairitu, ml.kfa)
+            Radio２種地盤.Checked = True
+        ElseIf JibanSyurui = 2 Then
+            Text３種地盤.Text = Format(JibanBairitu, ml.kfa)
+            Radio３種地盤.Checked = True
+        End If
+        If MensekiCHK = 0 Then Radio簡易計算.Checked = True
+        If MensekiCHK = 1 Then Radio精算面積.Checked = True
+        If KyoyoHensinRitu = 0.3 Then
+            Radio偏心３０.Checked = True
+        Else
+            Radio偏心１５.Checked = True
+        End If
+        WKaidate = Val(Kaidate)
+        WJibanSyurui = Val(JibanSyurui)
+        Text100.Text = KakuSunpo(0, 0)
+        Text200.Text = KakuSunpo(1, 0)
+        Text300.Text = KakuSunpo(2, 0)
+        Text101.Text = KakuSunpo(0, 1)
+        Text201.Text = KakuSunpo(1, 1)
+        Text301.Text = KakuSunpo(2, 1)
+        Text102.Text = KakuSunpo(0, 2)
+        Text202.Text = KakuSunpo(1, 2)
+        Text302.Text = KakuSunpo(2, 2)
+        Text103.Text = KakuSunpo(0, 3)
+        Text203.Text = KakuSunpo(1, 3)
+        Text303.Text = KakuSunpo(2, 3)
+        Saisyo1Chk = True
+        Check９００未満算定.Checked = Miman900Chk
+        Saisyo1Chk = False
+        Text階高平家.Text = CStr(KaiTakasa(0))
+        Text階高１階.Text = CStr(KaiTakasa(1))
+        Text階高２階.Text = CStr(KaiTakasa(2))
+        Text横架平家.Text = CStr(UtinoriTakasa(0))
+        Text横架１階.Text = CStr(UtinoriTakasa(1))
+        Text横架２階.Text = CStr(UtinoriTakasa(2))
+        Text天井平家.Text = CStr(JUNTAITakasa(0))
+        Text天井１階.Text = CStr(JUNTAITakasa(1))
+        Text天井２階.Text = CStr(JUNTAITakasa(2))
+        Text掃出高.Text = CStr(JUNTAITakasa(3))
+        Text腰窓大.Text = CStr(JUNTAITakasa(4))
+        Text腰窓中.Text = CStr(JUNTAITakasa(5))
+        Text小窓高.Text = CStr(JUNTAITakasa(6))
+        Text床倍率仕様1.Text = CStr(TokuYukaSiyo(0, 0))
+        Text床倍率仕様2.Text = CStr(TokuYukaSiyo(1, 0))
+        Text床倍率仕様3.Text = CStr(TokuYukaSiyo(2, 0))
+        Text床倍率仕様4.Text = CStr(TokuYukaSiyo(3, 0))
+        Text床倍率仕様5.Text = CStr(TokuYukaSiyo(4, 0))
+        Check制震使用.Checked = DanperUMUchk
+        If DanperUMUchk Then
+            Text制震金具名.Text = CStr(DanperName)
+            Text制震壁量１.Text = CStr(DanperBairitu)
+            Text制震壁量２.Text = CStr(DanperBairitu1)
+        End If
+        CheckＤＦ壁率比面積.Checked = TyokuKaberituMensekiChk
+        CheckＤＦ床面積.Checked = TyokuYukaMensekiChk
+        Check考慮無床面有.Checked = YukamensekiKoryoChk
+
+        Me.TabControl1.Visible = True
+        Me.TabControl1.SelectedTab = Me.TabControl1.TabPages(0)
+        ToolStrip概要.Checked = True
+        Select Case WKaidate
+            Case 0
+                ToolStrip１階.Enabled = True
+                ToolStrip２階.Enabled = False
+                ToolStrip３階.Enabled = False
+            Case 1
+                ToolStrip１階.Enabled = True
+                ToolStrip２階.Enabled = True
+                ToolStrip３階.Enabled = False
+            Case 2
+                ToolStrip１階.Enabled = True
+                ToolStrip２階.Enabled = True
+                ToolStrip３階.Enabled = True
+        End Select
+
+        Panel設計概要.Visible = True
+        iix = False
+        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+        ' The save flags are set as tgy and tgz set them: cleared, then set for the full edition.
+        HozonCHK = False
+        If 体験版Chk = False Then
+            HozonCHK = True
+        End If
+        stuvwxy = HozonCHK
+        stuuwxy = HozonCHK
+        stuvvxy = HozonCHK
+        stuvxxy = HozonCHK
+        sttvwxy = HozonCHK
+        stuwwxy = HozonCHK
+        GaiyoSetteiCHK = False
+        JUNKabeSetteiCHK = False
+        Exit Sub
+
+ERRR_EXIT:
+        Call FileClose(iqa)
+        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+        If SaisyoYomiChk = False Then
+            MessageBox.Show(ml.ErrorMessage09, ml.msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        End If
+        iix = False
+        ioj = True
+        Call FileNew()
+        ioj = False
+        Panel設計概要.Visible = True
     End Sub
 #End Region
 #Region "通常の保存　OPENFILE READ  処理  @the bgin"
@@ -731,6 +1379,274 @@ Label_END:
             表示ToolStripMenuItem.Enabled = True
             印刷ToolStripMenuItem.Enabled = True
         End If
+    End Sub
+#End Region
+#Region "ファイルメニューの入口"
+    ''' <summary>
+    ''' 新規作成 (menu and toolbar): the changed-data prompt of the open paths, then tmk, which
+    ''' asks once more and starts a new project (in drawing mode it clears the imported frame
+    ''' drawing instead).
+    ''' </summary>
+    Private Sub 新規作成ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 新規作成ToolStripMenuItem.Click, ToolStrip新規作成.Click
+        If 採用応力度表示Chk = True And Check布基礎概算.Checked = False Then
+            If MessageBox.Show(ml.nop, ml.noq, MessageBoxButtons.YesNo, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1) <> Windows.Forms.DialogResult.Yes Then
+                Exit Sub
+            End If
+        End If
+        ListBox8.Visible = False
+        tmk()
+        HozonTime = 0
+    End Sub
+
+    ''' <summary>
+    ''' 開く: the same steps as the toolbar's open button (ToolStrip標準_Click, case 2).
+    ''' </summary>
+    Private Sub 開くToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 開くToolStripMenuItem.Click
+        If 採用応力度表示Chk = True And Check布基礎概算.Checked = False Then
+            If MessageBox.Show(ml.nop, ml.noq, MessageBoxButtons.YesNo, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1) <> Windows.Forms.DialogResult.Yes Then
+                Exit Sub
+            End If
+        End If
+        ListBox8.Visible = False
+        Call 更新後の開始タイマー()
+        HozonTime = 0
+    End Sub
+
+    ''' <summary>
+    ''' Runs the open dialog (ファイル読込) with the autosave timer off, then restarts the timer
+    ''' only when autosave is on, as the history and drop paths do around their loads.
+    ''' </summary>
+    Private Sub 更新後の開始タイマー()
+        Timer2.Enabled = False
+        ファイル読込()
+        If JidoHozonChk = True Then
+            Timer2.Enabled = True
+        Else
+            Timer2.Enabled = False
+        End If
+        iok = False
+    End Sub
+
+    ''' <summary>
+    ''' 上書き保存 and the toolbar's save button: savefileALL with the autosave timer held off, as
+    ''' フォルダ確認 runs it.
+    ''' </summary>
+    Private Sub 上書き保存ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 上書き保存ToolStripMenuItem.Click, ToolStrip保存.Click
+        Timer2.Enabled = False
+        savefileALL()
+        If JidoHozonChk = True Then
+            Timer2.Enabled = True
+        Else
+            Timer2.Enabled = False
+        End If
+        iok = False
+        HozonTime = 0
+        Panel設計概要.Select()
+    End Sub
+
+    ''' <summary>
+    ''' 名前を付けて保存: asks for the name, which becomes the data folder and file name, then
+    ''' saves there.
+    ''' </summary>
+    Private Sub 名前を付けて保存ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 名前を付けて保存ToolStripMenuItem.Click
+        Timer2.Enabled = False
+        If 保存ファイル名選択() = True Then
+            iqk = 1
+            savefileALL()
+        End If
+        If JidoHozonChk = True Then
+            Timer2.Enabled = True
+        Else
+            Timer2.Enabled = False
+        End If
+        iok = False
+        HozonTime = 0
+        Panel設計概要.Select()
+    End Sub
+#End Region
+
+#Region "バックデータ（階の下図）"
+    ''' <summary>
+    ''' 新規ＤＸＦ読込: imports a drawing as the back data of the floor shown (DXFファイル読込).
+    ''' </summary>
+    Private Sub 新規ＤＸＦ読込ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 新規ＤＸＦ読込ToolStripMenuItem.Click
+        DXFファイル読込()
+    End Sub
+
+    ''' <summary>
+    ''' Entering バックＤＡＴＡ読込 offers saving and discarding only while some floor holds back
+    ''' data, as フォルダ変更 offers 退避フォルダ only once one is recorded.
+    ''' </summary>
+    Private Sub バックＤＡＴＡ読込ToolStripMenuItem_MouseEnter(sender As Object, e As EventArgs) Handles バックＤＡＴＡ読込ToolStripMenuItem.MouseEnter
+        If Val(DxfData1count) > 0 Or Val(DxfData2count) > 0 Or Val(DxfData3count) > 0 Then
+            読込バックデータ保存ToolStripMenuItem.Enabled = True
+            読込バックデータ破棄ToolStripMenuItem.Enabled = True
+        Else
+            読込バックデータ保存ToolStripMenuItem.Enabled = False
+            読込バックデータ破棄ToolStripMenuItem.Enabled = False
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' 読込バックデータ保存: writes the back data of the three floors to a file named through the
+    ''' save dialog: one Object(36000) array with the counts at 0 to 2 and floor n's row i, column
+    ''' j at 10 + (n - 1) * 10010 + i * 10 + j. 保存ＤＡＴＡ読込 reads it back.
+    ''' </summary>
+    Private Sub 読込バックデータ保存ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 読込バックデータ保存ToolStripMenuItem.Click
+        Dim bData(36000) As Object
+        Dim i, j As Integer
+        Dim wName As String
+        Using dlg As New SaveFileDialog
+            dlg.OverwritePrompt = True
+            If DATADRIVE <> "" And Directory.Exists(DATADRIVE) Then
+                dlg.InitialDirectory = DATADRIVE
+            ElseIf Directory.Exists(KihonFolder) Then
+                dlg.InitialDirectory = KihonFolder
+            End If
+            If dlg.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
+            wName = dlg.FileName
+        End Using
+        bData(0) = DxfData1count
+        bData(1) = DxfData2count
+        bData(2) = DxfData3count
+        For i = 0 To 1000
+            For j = 0 To 9
+                bData(10 + i * 10 + j) = DxfData1(i, j)
+                bData(10010 + i * 10 + j) = DxfData2(i, j)
+                bData(20020 + i * 10 + j) = DxfData3(i, j)
+            Next j
+        Next i
+        Try
+            If File.Exists(wName) Then File.Delete(wName)
+            iqa = FreeFile()
+            FileOpen(iqa, wName, OpenMode.Binary, OpenAccess.Write)
+            FilePut(iqa, bData)
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, ml.msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        Finally
+            FileClose(iqa)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' 保存ＤＡＴＡ読込: reads back data saved by 読込バックデータ保存 and shows it.
+    ''' </summary>
+    Private Sub 保存ＤＡＴＡ読込ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 保存ＤＡＴＡ読込ToolStripMenuItem.Click
+        Dim bData(36000) As Object
+        Dim i, j As Integer
+        OpenFileDialog1.Multiselect = False
+        OpenFileDialog1.CheckFileExists = True
+        OpenFileDialog1.Filter = ""
+        OpenFileDialog1.FileName = ""
+        If OpenFileDialog1.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
+        Try
+            iqa = FreeFile()
+            FileOpen(iqa, OpenFileDialog1.FileName, OpenMode.Binary, OpenAccess.Read)
+            FileGet(iqa, bData)
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, ml.msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        Finally
+            FileClose(iqa)
+        End Try
+        DxfData1count = Val(bData(0))
+        DxfData2count = Val(bData(1))
+        DxfData3count = Val(bData(2))
+        For i = 0 To 1000
+            For j = 0 To 9
+                DxfData1(i, j) = bData(10 + i * 10 + j)
+                DxfData2(i, j) = bData(10010 + i * 10 + j)
+                DxfData3(i, j) = bData(20020 + i * 10 + j)
+            Next j
+        Next i
+        バックデータ表示ToolStripMenuItem.Checked = True
+        GamenSaihyoji()
+    End Sub
+
+    ''' <summary>
+    ''' 読込バックデータ破棄: drops the back data of every floor after asking, as
+    ''' ButtonＤＸＦ図面削除 drops the frame drawings.
+    ''' </summary>
+    Private Sub 読込バックデータ破棄ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 読込バックデータ破棄ToolStripMenuItem.Click
+        Dim i, j As Integer
+        If MessageBox.Show(ml.ohm(), ml.kfm(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> Windows.Forms.DialogResult.Yes Then
+            Exit Sub
+        End If
+        DxfData1count = 0
+        DxfData2count = 0
+        DxfData3count = 0
+        For i = 0 To 1000
+            For j = 0 To 9
+                DxfData1(i, j) = 0
+                DxfData2(i, j) = 0
+                DxfData3(i, j) = 0
+            Next j
+        Next i
+        GamenSaihyoji()
+    End Sub
+#End Region
+
+#Region "ＤＸＦ出力"
+    ''' <summary>
+    ''' ＤＸＦ出力全階 / 当階: writes the check sheet of every storey, or of the storey shown (Kaisu),
+    ''' to a DXF file named through the save dialog. Each storey is the wall balance sheet (tkk,
+    ''' which ends with tkl) followed by the eccentricity section (tki), one below the other; the
+    ''' section writers put their entities on iqa, which DxfFileNo follows (tkq, tkr, tks).
+    ''' </summary>
+    Private Sub ＤＸＦ出力ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ＤＸＦ出力全階ToolStripMenuItem.Click, ＤＸＦ出力当階ToolStripMenuItem.Click
+        Dim wName As String
+        Dim kai, kaiFrom, kaiTo As Integer
+        Using dlg As New SaveFileDialog
+            dlg.Filter = ml.omr
+            dlg.OverwritePrompt = True
+            If DXFDRIVE <> "" And Directory.Exists(DXFDRIVE) Then
+                dlg.InitialDirectory = DXFDRIVE
+            ElseIf Directory.Exists(KihonFolder) Then
+                dlg.InitialDirectory = KihonFolder
+            End If
+            If dlg.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
+            wName = dlg.FileName
+        End Using
+        If sender Is ＤＸＦ出力当階ToolStripMenuItem Then
+            kaiFrom = Kaisu
+            kaiTo = Kaisu
+        Else
+            kaiFrom = 1
+            kaiTo = Val(Kaidate) + 1
+        End If
+        If kaiFrom < 1 Then kaiFrom = 1
+        If kaiTo > 3 Then kaiTo = 3
+
+        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
+        iqa = FreeFile()
+        FileOpen(iqa, wName, OpenMode.Output)
+        DxfFileNo = iqa
+        ' The DXF file format's own frame around the entities.
+        PrintLine(iqa, "0")
+        PrintLine(iqa, "SECTION")
+        PrintLine(iqa, "2")
+        PrintLine(iqa, "ENTITIES")
+        ikv = 0
+        ikw = 0
+        ilc = 200
+        ild = 1
+        ile = 100
+        ilf = 300
+        ilg = 300
+        For kai = kaiFrom To kaiTo
+            ilt = kai
+            ikx = ikw
+            tkk()
+            ikw = ikw - 300
+            tki()
+            ikw = ikw - 1000
+        Next
+        PrintLine(iqa, "0")
+        PrintLine(iqa, "ENDSEC")
+        PrintLine(iqa, "0")
+        PrintLine(iqa, "EOF")
+        FileClose(iqa)
+        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
     End Sub
 #End Region
 End Class

@@ -1092,7 +1092,11 @@ TAIKENBAN:
                 ' edited.
                 Timer2.Enabled = False
                 FileChk = 1
+                ' tgx takes a name held in iqh before the open dialog's, so the argument is handed
+                ' over there for this one read.
+                iqh = DropFileName
                 Call tgx()
+                iqh = ""
 
                 If JidoHozonChk Then
                     Timer2.Enabled = True
