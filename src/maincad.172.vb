@@ -73,8 +73,9 @@ Partial Public Class maincad
     ''' name is asked for; the autosave timer (iok True) asks nothing and writes nothing then.
     ''' The file is the two Object(36000) arrays wData and wXY written with FilePut, in the slots
     ''' tgy reads (wData(0) is the tag ml.ooi, wData(1) the version read from its 4th character
-    ''' on), plus the slots only tgx reads: MensekiData at wXY(21000..22019) and each part of the
-    ''' fields tgy keeps ml.nko-joined at wXY(23000..23107). HozonCHK is left as it is.
+    ''' on), plus the slots only tgx reads: MensekiData at wXY(21000..22019), each part of the
+    ''' fields tgy keeps ml.nko-joined at wXY(23000..23107), and the flags tgy reads as ml.mxc or
+    ''' ml.kjj as Booleans at wXY(23200..23211). HozonCHK is left as it is.
     ''' </summary>
     Public Sub savefileALL()
         Dim wData(36000), wXY(36000) As Object
@@ -166,7 +167,7 @@ Partial Public Class maincad
             wXY(23080 + i * 2) = MenZaiSeino(i, 0)
             wXY(23081 + i * 2) = MenZaiSeino(i, 1)
         Next i
-        ' The loader reads ml.kjj as off for these three and ml.mxc as on for the others.
+        ' tgy reads ml.kjj as off for these three and ml.mxc as on for the others.
         wData(46) = If(TutinuriKABEChk, ml.mxc, ml.kjj)
         wData(48) = If(NSUJIKAICHK, ml.mxc, ml.kjj)
         wData(49) = If(TantyuKeisanCHK, ml.mxc, ml.kjj)
@@ -298,6 +299,19 @@ Partial Public Class maincad
                 wXY(35700 + i * 10 + j) = KyokaiData(i, j)
             Next j
         Next i
+        ' The same flags as Booleans, for tgx.
+        wXY(23200) = TutinuriKABEChk
+        wXY(23201) = NSUJIKAICHK
+        wXY(23202) = TantyuKeisanCHK
+        wXY(23203) = Miman900Chk
+        wXY(23204) = Tekkin9Chk
+        wXY(23205) = DFRenkabe
+        wXY(23206) = 任意軸名ToolStripMenuItem.Checked
+        wXY(23207) = L1HasiraCHK
+        wXY(23208) = TutiKABEBairituChk
+        wXY(23209) = TyokuKaberituMensekiChk
+        wXY(23210) = TyokuYukaMensekiChk
+        wXY(23211) = YukamensekiKoryoChk
 
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
         Try
@@ -439,16 +453,12 @@ Partial Public Class maincad
         For i = 0 To 2
             KaiTakasa(i) = Val(wData(57 + i))
         Next i
-        TutinuriKABEChk = (wData(46) <> ml.kjj)
-        NSUJIKAICHK = (wData(48) <> ml.kjj)
-        TantyuKeisanCHK = (wData(49) <> ml.kjj)
-        Miman900Chk = (wData(50) = ml.mxc)
-        Tekkin9Chk = (wData(70) = ml.mxc)
-        If wData(75) = ml.mxc Then
-            DFRenkabe = True
-        ElseIf wData(75) = ml.kjj Then
-            DFRenkabe = False
-        End If
+        TutinuriKABEChk = CBool(wXY(23200))
+        NSUJIKAICHK = CBool(wXY(23201))
+        TantyuKeisanCHK = CBool(wXY(23202))
+        Miman900Chk = CBool(wXY(23203))
+        Tekkin9Chk = CBool(wXY(23204))
+        DFRenkabe = CBool(wXY(23205))
         壁倍率05を土塗壁ToolStripMenuItem.Checked = TutinuriKABEChk
         For i = 0 To 2
             For j = 0 To 3
@@ -533,16 +543,13 @@ Partial Public Class maincad
         XJikumei = Val(wXY(35100))
         YJikumei = Val(wXY(35101))
         SinGenten = Val(wXY(35102))
-        ' As in tgy, the axis-name choice is taken only when it is ml.mxc or ml.kjj.
-        If wXY(35103) = ml.mxc Or wXY(35103) = ml.kjj Then
-            任意軸名ToolStripMenuItem.Checked = (wXY(35103) = ml.mxc)
-            環境設定内容ToolStripMenuItem.Checked = Not 任意軸名ToolStripMenuItem.Checked
-            デフォルトToolStripMenuItem.Checked = False
-        End If
-        L1HasiraCHK = (wXY(35110) = ml.mxc)
+        任意軸名ToolStripMenuItem.Checked = CBool(wXY(23206))
+        環境設定内容ToolStripMenuItem.Checked = Not 任意軸名ToolStripMenuItem.Checked
+        デフォルトToolStripMenuItem.Checked = False
+        L1HasiraCHK = CBool(wXY(23207))
         Ｌ１１０ToolStripMenuItem.Checked = L1HasiraCHK
         Ｌ１１２ToolStripMenuItem.Checked = Not L1HasiraCHK
-        TutiKABEBairituChk = (wXY(35111) = ml.mxc)
+        TutiKABEBairituChk = CBool(wXY(23208))
         土塗壁倍率を１０以上ToolStripMenuItem.Checked = TutiKABEBairituChk
         For i = 0 To 4
             TokuYukaSiyo(i, 0) = wXY(35121 + i * 2)
@@ -555,14 +562,14 @@ Partial Public Class maincad
         For i = 4 To 7
             YaneYukaJuryo(i) = Val(wXY(23100 + i))
         Next i
-        TyokuKaberituMensekiChk = (wXY(35519) = ml.mxc)
+        TyokuKaberituMensekiChk = CBool(wXY(23209))
         For i = 0 To 3
             For j = 0 To 3
                 MaxKaberituMenseki(i, j) = wXY(35520 + i * 10 + j)
             Next j
         Next i
-        TyokuYukaMensekiChk = (wXY(35590) = ml.mxc)
-        YukamensekiKoryoChk = (wXY(35592) = ml.mxc)
+        TyokuYukaMensekiChk = CBool(wXY(23210))
+        YukamensekiKoryoChk = CBool(wXY(23211))
         For i = 1 To 3
             TyokuYukaMenseki(i) = wXY((i - 1) * 10 + 35600)
             TyokuBalMenseki(i) = wXY((i - 1) * 10 + 35601)
@@ -1633,20 +1640,23 @@ Label_END:
         ile = 100
         ilf = 300
         ilg = 300
-        For kai = kaiFrom To kaiTo
-            ilt = kai
-            ikx = ikw
-            tkk()
-            ikw = ikw - 300
-            tki()
-            ikw = ikw - 1000
-        Next
-        PrintLine(iqa, "0")
-        PrintLine(iqa, "ENDSEC")
-        PrintLine(iqa, "0")
-        PrintLine(iqa, "EOF")
-        FileClose(iqa)
-        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+        Try
+            For kai = kaiFrom To kaiTo
+                ilt = kai
+                ikx = ikw
+                tkk()
+                ikw = ikw - 300
+                tki()
+                ikw = ikw - 1000
+            Next
+            PrintLine(iqa, "0")
+            PrintLine(iqa, "ENDSEC")
+            PrintLine(iqa, "0")
+            PrintLine(iqa, "EOF")
+        Finally
+            FileClose(iqa)
+            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+        End Try
     End Sub
 #End Region
 End Class
