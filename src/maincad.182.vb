@@ -73,6 +73,8 @@ Partial Public Class maincad
             ioj = True
             ma.mh.FileNew()
             ioj = False
+            ' As after every FileNew on the load paths, the name goes, so a save asks for one.
+            ma.mh.FileName = ""
         End If
     End Sub
 
