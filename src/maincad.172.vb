@@ -74,7 +74,8 @@ Partial Public Class maincad
     ''' The file is the two Object(36000) arrays wData and wXY written with FilePut, in the slots
     ''' tgy reads (wData(0) is the tag ml.ooi, wData(1) the version read from its 4th character
     ''' on), plus the slots only tgx reads: MensekiData at wXY(21000..22019), each part of the
-    ''' fields tgy keeps ml.nko-joined at wXY(23000..23107), and the flags tgy reads as ml.mxc or
+    ''' fields tgy keeps ml.nko-joined at wXY(23000..23107), KakuSunpo(2, 0..1) at wXY(23110..23111)
+    ''' (tgy's slots for them hold two counts), and the flags tgy reads as ml.mxc or
     ''' ml.kjj as Booleans at wXY(23200..23211). HozonCHK is left as it is.
     ''' </summary>
     Public Sub savefileALL()
@@ -181,9 +182,12 @@ Partial Public Class maincad
             wData(57 + i) = KaiTakasa(i)
         Next i
         wData(70) = If(Tekkin9Chk, ml.mxc, ml.kjj)
-        ' Slots 71 and 72 are also the loader's KakuSunpo(2, 0) and (2, 1); the counts are kept.
+        ' Slots 71 and 72 are also tgy's KakuSunpo(2, 0) and (2, 1); the counts are kept there and
+        ' those two sizes go to their own slots for tgx.
         wData(71) = TakakuYukaCount
         wData(72) = Kaku3Count
+        wXY(23110) = KakuSunpo(2, 0)
+        wXY(23111) = KakuSunpo(2, 1)
         wData(75) = If(DFRenkabe, ml.mxc, ml.kjj)
         For i = 0 To 2
             wData(81 + i) = MitukeMensekiX(i + 1)
@@ -465,6 +469,8 @@ Partial Public Class maincad
                 KakuSunpo(i, j) = wData(51 + i * 10 + j)
             Next j
         Next i
+        KakuSunpo(2, 0) = wXY(23110)
+        KakuSunpo(2, 1) = wXY(23111)
         TakakuYukaCount = wData(71)
         Kaku3Count = wData(72)
         For i = 0 To 2
