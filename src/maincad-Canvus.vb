@@ -12,7 +12,7 @@ Partial Public Class maincad
     Private f印刷オフセット As Boolean
 
     '** 簡易ベタ基礎数値の印刷（２０１６．９．２２）
-    Sub プリンタ簡易ベタ基礎数値出力(ByVal g As Graphics)
+    Sub プリンタ簡易ベタ基礎地耐力出力(ByVal g As Graphics)
         Dim 印刷モード As Integer
         Dim hlf As Single
         Dim obg1 As String

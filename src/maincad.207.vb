@@ -51,9 +51,9 @@ Partial Public Class maincad
 
         Textバル地震時重量1.Text = Format(temp, ml.kfa)
 
-        Call 荷重計計算()
+        Call toi()
 
-        Call 基礎重量の判定処理()
+        Call tnj()
 
         iix = False
 
@@ -125,7 +125,7 @@ Partial Public Class maincad
 
         If temp > 0 Then Groupベタ基礎.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 
-        Call 基礎重量の判定処理()
+        Call tnj()
 
         iix = False
 
@@ -238,7 +238,7 @@ Partial Public Class maincad
 
         If temp > 0 Then Group布基礎重量.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 
-        Call 基礎重量の判定処理()
+        Call tnj()
 
     End Sub
 #End Region

@@ -31,7 +31,7 @@ Partial Public Class maincad
             Next i
             ' The display is refreshed only when at least one row on this floor was cleared.
             If num > 0 Then
-                RefreshKabetyoData()
+                tlq()
                 GamenSaihyoji()
             Else
                 MessageBox.Show(ml.NoWallLinesMessage, ml.InfoCaption, _

@@ -311,7 +311,7 @@ Partial Public Class maincad
         ' again only when KeisanHoho is 11.
         If Radio耐震等級１.Checked = True Then
             Check性能準耐力壁割合.Checked = False
-            KumiawaseryoukeisuKetteiKari1()
+            tgr()
             If Radio耐風等級１.Checked = True Then
                 Label17.Enabled = False
                 Group多雪区域.Enabled = False
@@ -334,7 +334,7 @@ Partial Public Class maincad
             End If
 
         ElseIf Radio耐震等級２.Checked = True Then
-            KumiawaseryoukeisuKetteiKari2()
+            tgs()
             Label17.Enabled = True
             If isLoading = False Then
                 If ma.mh.Beta水平荷重(69) = ma.ml.mxc Then
@@ -354,7 +354,7 @@ Partial Public Class maincad
             End If
 
         ElseIf Radio耐震等級３.Checked = True Then
-            KumiawaseryoukeisuKetteiKari3()
+            tgt()
             Label17.Enabled = True
             If isLoading = False Then
                 If ma.mh.Beta水平荷重(69) = ma.ml.mxc Then
@@ -394,7 +394,7 @@ Partial Public Class maincad
             End If
         End If
         If Radio耐風等級１.Checked = True Then
-            KumiawaseryoukeisuKetteiKari5()
+            tgu()
             If Radio耐震等級１.Checked = True Then
                 Label17.Enabled = False
                 Group多雪区域.Enabled = False
@@ -429,7 +429,7 @@ Partial Public Class maincad
                     windClickCount = 0
                 End If
             End If
-            KumiawaseryoukeisuKetteiKari6()
+            tgv()
             Label17.Enabled = True
             If isLoading = False Then
                 If ma.mh.Beta水平荷重(66) = ma.ml.mxc Then
@@ -529,7 +529,7 @@ Partial Public Class maincad
             Radio性能重い屋根.Checked = False
             Radio性能軽い屋根.BackColor = Color.FromKnownColor(KnownColor.Control)
             Radio性能重い屋根.BackColor = Color.FromKnownColor(KnownColor.Control)
-            Call Shindoshinbaiseki()
+            Call Button性能表示壁量再計算_Click(Nothing, EventArgs.Empty)
         ElseIf Radio積雪多雪.Checked = True Then
             Radio積雪一般.BackColor = Color.FromKnownColor(KnownColor.Control)
             Radio積雪多雪.BackColor = Color.FromArgb(192, 255, 255)
@@ -577,6 +577,21 @@ Partial Public Class maincad
         ' For example, Radio積雪15 gives 1.5 for both WSekisetuHukasa and SaisinSekisetu.
         ma.mh.SaisinSekisetu = ma.mh.WSekisetuHukasa
         Call Sekisetubaiseki()
+    End Sub
+
+    ''' <summary>
+    ''' Heavy-snow area: the snow rows of JisinBairitu follow the chosen depth SaisinSekisetu with the
+    ''' same factors the start-up fill uses (one metre adds 14 to 16), then the grade's wall amounts
+    ''' are shown again, since the area handler cleared them.
+    ''' </summary>
+    Private Sub Sekisetubaiseki()
+        ma.mh.JisinBairitu(1, 0) = Fix(39 + 14 * (ma.mh.SaisinSekisetu - 1) + 0.9)
+        ma.mh.JisinBairitu(1, 3) = Fix(67 + 14 * (ma.mh.SaisinSekisetu - 1) + 0.9)
+        ma.mh.JisinBairitu(1, 4) = Fix(46 + 14 * (ma.mh.SaisinSekisetu - 1) + 0.9)
+        ma.mh.JisinBairitu(1, 6) = Fix(95 + 14 * (ma.mh.SaisinSekisetu - 1) + 0.9)
+        ma.mh.JisinBairitu(1, 7) = Fix(71 + 15 * (ma.mh.SaisinSekisetu - 1) + 0.9)
+        ma.mh.JisinBairitu(1, 8) = Fix(52 + 16 * (ma.mh.SaisinSekisetu - 1) + 0.9)
+        Call Button性能表示壁量再計算_Click(Nothing, EventArgs.Empty)
     End Sub
 
     Private Sub Radio性能軽い屋根_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Radio性能軽い屋根.CheckedChanged

@@ -115,18 +115,18 @@ TUTIKABS:
                     ' set. Otherwise this branch leaves the lists as they are.
                     If KabeNyuryokujiSiyouChk = True Then
                         If Radio軸組工法.Checked = True Then
-                            Call Byo壁倍率()
+                            Call tfi()
                         Else
-                            Call Byo2()
+                            Call tfj()
                         End If
                     End If
                 ElseIf WorkStyle = 34 Then
                     ListBox8.Items.Clear()
                     ListBox8.Visible = False
                 ElseIf WorkStyle >= 25 And WorkStyle <= 30 Or WorkStyle = 78 Then
-                    Call ByoSIP倍率設定3()
+                    Call tfl()
                 ElseIf WorkStyle >= 40 And WorkStyle <= 59 Then
-                    Call MokuBairituValue2()
+                    Call tfk()
                 End If
                 ' This prompt comes after the rate lists above have already been rebuilt.
                 ' Answering No exits with the menu still checked and TutiKABEBairituChk unchanged.
