@@ -242,6 +242,34 @@ Partial Public Class maincad
 
     End Sub
     ''' <summary>
+    ''' Recomputes the inner-wall weight of each storey from its three finish weights and its wall
+    ''' area, rounded up to 0.01 as the inner-wall buttons do, and adopts it. A storey with no area
+    ''' keeps its fields as they are.
+    ''' </summary>
+    Private Sub 内壁合計仕上重量()
+        Dim wei As Single
+        iix = True
+        If Val(Text内壁面積1.Text) > 0 Then
+            wei = (Val(Text内壁仕上重量11.Text) + Val(Text内壁仕上重量12.Text) + Val(Text内壁仕上重量13.Text)) * Val(Text内壁面積1.Text)
+            wei = Fix(wei * 100 + 0.9) / 100
+            Text内壁重量1.Text = Format(wei, ml.kfa())
+            Text内壁採用重量1.Text = Format(wei, ml.kfa())
+        End If
+        If Val(Text内壁面積2.Text) > 0 Then
+            wei = (Val(Text内壁仕上重量21.Text) + Val(Text内壁仕上重量22.Text) + Val(Text内壁仕上重量23.Text)) * Val(Text内壁面積2.Text)
+            wei = Fix(wei * 100 + 0.9) / 100
+            Text内壁重量2.Text = Format(wei, ml.kfa())
+            Text内壁採用重量2.Text = Format(wei, ml.kfa())
+        End If
+        If Val(Text内壁面積3.Text) > 0 Then
+            wei = (Val(Text内壁仕上重量31.Text) + Val(Text内壁仕上重量32.Text) + Val(Text内壁仕上重量33.Text)) * Val(Text内壁面積3.Text)
+            wei = Fix(wei * 100 + 0.9) / 100
+            Text内壁重量3.Text = Format(wei, ml.kfa())
+            Text内壁採用重量3.Text = Format(wei, ml.kfa())
+        End If
+        iix = False
+    End Sub
+    ''' <summary>
     ''' Also runs on every key press in Text内壁長2.
     ''' </summary>
     Private Sub Radio３種地盤_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Radio３種地盤.CheckedChanged, Radio２種地盤.CheckedChanged, Radio１種地盤.CheckedChanged
@@ -395,7 +423,7 @@ Partial Public Class maincad
                 mh.JisinBairitu(i, j) = 0
             Next
         Next
-        所要壁量再表示()
+        tfs()
     End Sub
 
     ''' <summary>

@@ -95,12 +95,12 @@ Partial Public Class maincad
             Exit Sub
         End If
 
-        ' Unlike the detailed reset, this path loads its form values through 建物重量初期値2 and does not
+        ' Unlike the detailed reset, this path loads its form values through mh.建物重量デフォルト値２ and does not
         ' copy storey heights into the bearing fields.
         If iix = False Then
             ma.mh.建物重量デフォルト値()
 
-            建物重量初期値2()
+            ma.mh.建物重量デフォルト値２()
 
             ma.mh.柱負担検討7()
         End If
