@@ -350,4 +350,158 @@ Partial Public Class SetugoKekka
 
     End Sub
 
+    ''' <summary>
+    ''' Marks the floor and brace specifications used on the storey shown (mh.KaiHyoji), as the
+    ''' printed specification table marks them, for the floor-ratio view drawn by KaBaiKekkaSiyo.
+    ''' </summary>
+    Private Sub YukaBairituSiyo()
+        Dim i As Integer
+        For i = 0 To 26
+            mh.YukaSiyoBango(i) = 0
+        Next
+        For i = 0 To 20
+            mh.HiutiSiyoBango(i) = 0
+        Next
+        mh.YukaSiyoBangoSantei()
+        mh.HiutiSiyoBangoSantei()
+    End Sub
+
+    ''' <summary>
+    ''' Draws the floor-ratio view of the storey shown into a new bitmap on PictureBox1, in the
+    ''' blocks the caller sized the box for: title (54 px), one row per X and per Y line of
+    ''' YukaBairituKeisan (17 px, the ratio in column 27 in red above 3.0), the specification list
+    ''' with the marks of YukaBairituSiyo, the special floors of TokuYukaSiyo when any is set, and
+    ''' the supplementary rows of YukaBairituHojo.
+    ''' </summary>
+    Private Sub KaBaiKekkaSiyo()
+        On Error Resume Next
+        Dim bm As Bitmap
+        Dim g As Graphics
+        Dim objFont As Font
+        Dim sf As New StringFormat
+        Dim sz As SizeF
+        Dim y As Single
+        Dim d, i, n, cnt, hojoCnt As Integer
+        Dim keisan(,) As Object
+        Dim hojo(,) As Object
+        Dim txt As String
+        Dim names() As String
+        Dim values() As String
+        Dim col() As Integer = {0, 1, 3, 4, 16, 20, 8, 27}
+        Dim colX() As Integer = {30, 100, 170, 240, 310, 380, 450, 540}
+
+        PictureBox1.Width = 654
+        If PictureBox1.Width < 10 Or PictureBox1.Height < 10 Then Exit Sub
+        bm = New Bitmap(PictureBox1.Width, PictureBox1.Height)
+        PictureBox1.Image = bm
+        g = Graphics.FromImage(PictureBox1.Image)
+        g.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAliasGridFit
+
+        If mh.KaiHyoji = 0 Then
+            txt = ml.lhq
+            hojo = mh.YukaBairituHojo1 : hojoCnt = mh.YukaBaiHojoCount1
+        Else
+            txt = ml.lhr
+            hojo = mh.YukaBairituHojo2 : hojoCnt = mh.YukaBaiHojoCount2
+        End If
+        objFont = New Font(ml.Ό(), 14, FontStyle.Bold)
+        sz = g.MeasureString(txt, objFont, 1000, sf)
+        g.DrawString(txt, objFont, Brushes.Red, 44, 20 - Int(sz.Height / 2))
+        objFont = New Font(ml.Ό(), 9, FontStyle.Regular)
+        y = 40
+        g.DrawLine(Pens.Black, 10, y, 620, y)
+        y = 54
+
+        ' X lines first, then Y lines, each after a ruled gap row.
+        For d = 0 To 1
+            If mh.KaiHyoji = 0 Then
+                If d = 0 Then keisan = mh.YukaBairituKeisan1X : cnt = mh.YukaBairituCount1X Else keisan = mh.YukaBairituKeisan1Y : cnt = mh.YukaBairituCount1Y
+            Else
+                If d = 0 Then keisan = mh.YukaBairituKeisan2X : cnt = mh.YukaBairituCount2X Else keisan = mh.YukaBairituKeisan2Y : cnt = mh.YukaBairituCount2Y
+            End If
+            g.DrawLine(Pens.Black, 10, y, 620, y)
+            y = y + 17
+            g.DrawLine(Pens.Black, 10, y, 620, y)
+            For i = 0 To cnt - 1
+                For n = 0 To 7
+                    If col(n) = 0 Or col(n) = 16 Or col(n) = 20 Then
+                        txt = CStr(keisan(i, col(n)))
+                    Else
+                        txt = Format(Val(keisan(i, col(n))), ml.kfa)
+                    End If
+                    sz = g.MeasureString(txt, objFont, 1000, sf)
+                    If col(n) = 27 And Val(keisan(i, 27)) > 3.0# Then
+                        g.DrawString(txt, objFont, Brushes.Red, colX(n) - Int(sz.Width / 2), y + 8 - Int(sz.Height / 2))
+                    Else
+                        g.DrawString(txt, objFont, Brushes.Black, colX(n) - Int(sz.Width / 2), y + 8 - Int(sz.Height / 2))
+                    End If
+                Next
+                y = y + 17
+                g.DrawLine(Pens.Black, 10, y, 620, y)
+            Next
+        Next
+        y = y + 67
+
+        ' Specification list: mark, number, name and ratio, 17 px a row.
+        If mh.YukaBairituChk = False Then
+            names = New String() {ml.lvj, ml.lvk, ml.lvl, ml.lvm, ml.lvn, ml.lvo, ml.lvp, ml.lvq, ml.lvr, ml.lvs, ml.lvt, ml.lvu, ml.lvv, ml.lvw, ml.lvx, ml.lvy, ml.lvz, ml.lwa, ml.lwb, ml.lwc, ml.mjy, ml.mjz, ml.mka, ml.mkb, ml.mkc, ml.mkd, ml.mkf, ml.mkh, ml.mkj, ml.mkk, ml.mkl, ml.mkm, ml.mkn, ml.mko, ml.mkp, ml.mkq, ml.mkr, ml.mks}
+            values = New String() {ml.lwd, ml.lwe, ml.lwf, ml.lwg, ml.lwh, ml.lwi, ml.lwj, ml.lwk, ml.lwl, ml.tpw, ml.Ы, ml.lwm, ml.Ф, ml.lwn, ml.lwi, ml.lwi, ml.Ъ, ml.lwn, ml.lwn, ml.lwo, ml.Т, ml.Ц, ml.Ъ, ml.У, ml.tpw, ml.Ы, ml.Ф, ml.Ш, ml.Ь, ml.Т, ml.Ц, ml.Ъ, ml.У, ml.tpw, ml.Ы, ml.Ф, ml.Ш, ml.Ь}
+        Else
+            names = New String() {ml.lvj, ml.lvk, ml.lvl, ml.lvm, ml.lvn, ml.lvo, ml.lvp, ml.lvq, ml.lvr, ml.lvs, ml.lvt, ml.lvu, ml.lvv, ml.lvw, ml.lwp, ml.lwq, ml.kly, ml.klz, ml.lwr, ml.lws, ml.lze, ml.lzf, ml.lzg, ml.lzh, ml.lzi, ml.lzj, ml.lzk, ml.lzl, ml.lzm}
+            values = New String() {ml.lwd, ml.lwe, ml.lwf, ml.lwg, ml.lwh, ml.lwi, ml.lwt, ml.lwu, ml.lwl, ml.tpw, ml.Ы, ml.lwm, ml.Ф, ml.lwn, ml.lwi, ml.Ъ, ml.lwf, ml.lwi, ml.lwn, ml.lwo, ml.Т, ml.Ц, ml.Ъ, ml.У, ml.tpw, ml.Ы, ml.Ф, ml.Ш, ml.Ь}
+        End If
+        g.DrawLine(Pens.Black, 10, y, 620, y)
+        For i = 0 To names.Length - 1
+            ' The first 20 rows are floor specifications, the rest brace specifications.
+            txt = ""
+            If i < 20 Then
+                If mh.YukaSiyoBango(i + 1) = 1 Then txt = ml.lmc
+            Else
+                If mh.HiutiSiyoBango(i - 19) = 1 Then txt = ml.lmc
+            End If
+            sz = g.MeasureString(txt, objFont, 1000, sf)
+            g.DrawString(txt, objFont, Brushes.Black, 20 - Int(sz.Width / 2), y + 8 - Int(sz.Height / 2))
+            sz = g.MeasureString(CStr(i + 1), objFont, 1000, sf)
+            g.DrawString(CStr(i + 1), objFont, Brushes.Black, 45 - Int(sz.Width / 2), y + 8 - Int(sz.Height / 2))
+            sz = g.MeasureString(names(i), objFont, 1000, sf)
+            g.DrawString(names(i), objFont, Brushes.Black, 70, y + 8 - Int(sz.Height / 2))
+            sz = g.MeasureString(values(i), objFont, 1000, sf)
+            g.DrawString(values(i), objFont, Brushes.Black, 590 - Int(sz.Width / 2), y + 8 - Int(sz.Height / 2))
+            y = y + 17
+            g.DrawLine(Pens.Black, 10, y, 620, y)
+        Next
+
+        ' Special floors 41 to 45, shown when any of them has a ratio.
+        If Val(mh.TokuYukaSiyo(0, 1)) > 0 Or Val(mh.TokuYukaSiyo(1, 1)) > 0 Or Val(mh.TokuYukaSiyo(2, 1)) > 0 Or Val(mh.TokuYukaSiyo(3, 1)) > 0 Or Val(mh.TokuYukaSiyo(4, 1)) > 0 Then
+            y = y + 17
+            g.DrawLine(Pens.Black, 10, y, 620, y)
+            For i = 0 To 4
+                txt = ""
+                If mh.YukaSiyoBango(i + 22) = 1 Then txt = ml.lmc
+                g.DrawString(txt, objFont, Brushes.Black, 15, y + 2)
+                g.DrawString(CStr(i + 41), objFont, Brushes.Black, 38, y + 2)
+                g.DrawString(CStr(mh.TokuYukaSiyo(i, 0)), objFont, Brushes.Black, 70, y + 2)
+                txt = Format(Val(mh.TokuYukaSiyo(i, 1)), ml.kfa)
+                sz = g.MeasureString(txt, objFont, 1000, sf)
+                g.DrawString(txt, objFont, Brushes.Black, 590 - Int(sz.Width / 2), y + 2)
+                y = y + 17
+                g.DrawLine(Pens.Black, 10, y, 620, y)
+            Next
+        End If
+
+        ' Supplementary rows: number, text and value, 14 px a row.
+        If hojoCnt > 0 Then
+            y = y + 14
+            For i = 1 To hojoCnt
+                g.DrawString(CStr(hojo(i, 1)), objFont, Brushes.Black, 38, y)
+                g.DrawString(CStr(hojo(i, 0)), objFont, Brushes.Black, 70, y)
+                txt = Format(Val(hojo(i, 2)), ml.kfa)
+                sz = g.MeasureString(txt, objFont, 1000, sf)
+                g.DrawString(txt, objFont, Brushes.Black, 590 - Int(sz.Width / 2), y)
+                y = y + 14
+            Next
+        End If
+        g.Dispose()
+    End Sub
+
 End Class

@@ -648,4 +648,145 @@ Partial Public Class maincad
     End Sub
 
 
+    ''' <summary>
+    ''' Weight page of the detailed mat-foundation print: the adopted weights of each storey, the
+    ''' foundation weight, the bearing-check weights and floor areas, and the bearing results, as
+    ''' they stand on screen. Row captions are the captions of the screen groups they come from;
+    ''' storey columns follow the bearing check, where index 1 is the only or upper storey.
+    ''' Coordinates are millimetres from PLeft and PTop, as on the simplified page.
+    ''' </summary>
+    Sub プリンタベタ基礎地耐力出力(ByVal g As Graphics)
+        Dim objPen As New System.Drawing.Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
+        Dim objFont As Font
+        Dim sf As New StringFormat
+        Dim sz As SizeF
+        Dim hlf, top As Single
+        Dim i, lo, up As Integer
+        Dim cap(8) As String
+        Dim v1(8), v2(8) As String
+
+        On Error GoTo PRTERR
+
+        g.PageUnit = GraphicsUnit.Millimeter
+        Komoku(0) = Text工事名称.Text
+        If f印刷オフセット = False Then
+            PLeft = 15
+            PTop = 10
+        Else
+            If 印刷オフセットX <= 5 Then PLeft = 20 - 印刷オフセットX Else PLeft = 15
+            If 印刷オフセットY <= 5 Then PTop = 16 - 印刷オフセットY Else PTop = 11
+        End If
+
+        objFont = New Font(ml.Ό(), 8, FontStyle.Regular)
+        g.DrawString(ml.nsp() & mh.VERSION & ml.mfo(), objFont, Brushes.Black, CSng(PLeft), CSng(PTop - 10))
+        g.DrawString(Komoku(0), objFont, Brushes.Black, CSng(PLeft), CSng(PTop - 7))
+
+        ' Same page numbering as the simplified page.
+        If mh.ベタ基礎印刷Chk Then ベタ基礎印刷頁 = mh.ベタ基礎印刷頁
+        ベタ基礎印刷頁 = ベタ基礎印刷頁 + 1
+        mh.ベタ基礎印刷頁 = ベタ基礎印刷頁
+        If mh.ベタ基礎印刷頁有 Then
+            objFont = New Font(mh.InsatuFont, 10.5, FontStyle.Regular)
+            sz = g.MeasureString(ml.nsy() & CStr(ベタ基礎印刷頁) & ml.nsz(), objFont, 1000, sf)
+            g.DrawString(ml.nsy() & CStr(ベタ基礎印刷頁) & ml.nsz(), objFont, Brushes.Black, CSng(mh.PLeft + 90 - sz.Width / 2), CSng(mh.PTop + 275 - sz.Height))
+        End If
+
+        objFont = New Font(mh.InsatuFont, 12, FontStyle.Regular)
+        sz = g.MeasureString(Checkベタ基礎建物重量.Text, objFont, 5000, sf)
+        g.DrawString(Checkベタ基礎建物重量.Text, objFont, Brushes.Black, CSng(PLeft + (180 - sz.Width) / 2), CSng(PTop + 2))
+
+        ' lo is the index of the ground storey, up that of the upper storey (0 when there is none).
+        If mh.Kaidate = 1 Then
+            lo = 2 : up = 1
+        Else
+            lo = 1 : up = 0
+        End If
+        cap(0) = Group屋根重量1.Text : v1(0) = 階別重量(Text屋根採用重量1, Text屋根採用重量2, lo) : v2(0) = 階別重量(Text屋根採用重量1, Text屋根採用重量2, up)
+        cap(1) = Group外壁重量1.Text : v1(1) = 階別重量(Text外壁採用重量1, Text外壁採用重量2, lo) : v2(1) = 階別重量(Text外壁採用重量1, Text外壁採用重量2, up)
+        cap(2) = "" : v1(2) = 階別重量(Text軒上壁面積12, Text軒上壁面積22, lo) : v2(2) = 階別重量(Text軒上壁面積12, Text軒上壁面積22, up)
+        cap(3) = Group内壁重量1.Text : v1(3) = 階別重量(Text内壁採用重量1, Text内壁採用重量2, lo) : v2(3) = 階別重量(Text内壁採用重量1, Text内壁採用重量2, up)
+        cap(4) = Group床重量1.Text : v1(4) = 階別重量(Text床採用重量1, Text床採用重量2, lo) : v2(4) = 階別重量(Text床採用重量1, Text床採用重量2, up)
+        cap(5) = Groupバルコニー重量1.Text : v1(5) = 階別重量(Textバル採用重量1, Textバル採用重量2, lo) : v2(5) = 階別重量(Textバル採用重量1, Textバル採用重量2, up)
+        If Check布基礎概算.Checked = True Then
+            cap(6) = Group布基礎重量.Text : v1(6) = Text布基礎合計重.Text
+        Else
+            cap(6) = Groupベタ基礎.Text : v1(6) = Textベタ基礎合計重量.Text
+        End If
+        v2(6) = ""
+        cap(7) = GroupBox67.Text : v1(7) = Text地耐力重量1.Text : v2(7) = Text地耐力重量2.Text
+        cap(8) = GroupBox66.Text : v1(8) = Text地耐力床面1.Text : v2(8) = Text地耐力床面2.Text
+
+        objFont = New Font(mh.InsatuFont, 9, FontStyle.Regular)
+        objPen.Width = 0.3
+        hlf = PTop + 10 : top = hlf
+        g.DrawLine(objPen, CSng(PLeft), hlf, CSng(PLeft + 180), hlf)
+        objPen.Width = 0.1
+        ' Storey headings, as on the simplified page.
+        hlf = hlf + 2.5
+        sz = g.MeasureString(ml.lhq(), objFont, 5000, sf)
+        g.DrawString(ml.lhq(), objFont, Brushes.Black, CSng(PLeft + 120 - sz.Width / 2), hlf - sz.Height / 2)
+        If up > 0 Then
+            sz = g.MeasureString(ml.lhr(), objFont, 5000, sf)
+            g.DrawString(ml.lhr(), objFont, Brushes.Black, CSng(PLeft + 155 - sz.Width / 2), hlf - sz.Height / 2)
+        End If
+        hlf = hlf + 2.5
+        g.DrawLine(objPen, CSng(PLeft), hlf, CSng(PLeft + 180), hlf)
+        ' One 5 mm row per item; values right-aligned at 137 and 172 mm.
+        For i = 0 To 8
+            hlf = hlf + 2.5
+            sz = g.MeasureString(cap(i), objFont, 5000, sf)
+            g.DrawString(cap(i), objFont, Brushes.Black, CSng(PLeft + 3), hlf - sz.Height / 2)
+            If Val(v1(i)) <> 0 Then
+                sz = g.MeasureString(Format(Val(v1(i)), ml.kfa()), objFont, 5000, sf)
+                g.DrawString(Format(Val(v1(i)), ml.kfa()), objFont, Brushes.Black, CSng(PLeft + 137 - sz.Width), hlf - sz.Height / 2)
+            End If
+            If up > 0 And Val(v2(i)) <> 0 Then
+                sz = g.MeasureString(Format(Val(v2(i)), ml.kfa()), objFont, 5000, sf)
+                g.DrawString(Format(Val(v2(i)), ml.kfa()), objFont, Brushes.Black, CSng(PLeft + 172 - sz.Width), hlf - sz.Height / 2)
+            End If
+            hlf = hlf + 2.5
+            g.DrawLine(objPen, CSng(PLeft), hlf, CSng(PLeft + 180), hlf)
+        Next
+        ' The total and the bearing results span the storey columns.
+        hlf = hlf + 2.5
+        sz = g.MeasureString(Format(Val(Text地耐力重量計.Text), ml.kfa()), objFont, 5000, sf)
+        g.DrawString(Format(Val(Text地耐力重量計.Text), ml.kfa()), objFont, Brushes.Black, CSng(PLeft + 172 - sz.Width), hlf - sz.Height / 2)
+        hlf = hlf + 2.5
+        g.DrawLine(objPen, CSng(PLeft), hlf, CSng(PLeft + 180), hlf)
+        hlf = hlf + 2.5
+        sz = g.MeasureString(Label290.Text, objFont, 5000, sf)
+        g.DrawString(Label290.Text, objFont, Brushes.Black, CSng(PLeft + 3), hlf - sz.Height / 2)
+        sz = g.MeasureString(Text地耐力平家.Text, objFont, 5000, sf)
+        g.DrawString(Text地耐力平家.Text, objFont, Brushes.Black, CSng(PLeft + 172 - sz.Width), hlf - sz.Height / 2)
+        hlf = hlf + 2.5
+        g.DrawLine(objPen, CSng(PLeft), hlf, CSng(PLeft + 180), hlf)
+        hlf = hlf + 2.5
+        sz = g.MeasureString(Label289.Text, objFont, 5000, sf)
+        g.DrawString(Label289.Text, objFont, Brushes.Black, CSng(PLeft + 3), hlf - sz.Height / 2)
+        sz = g.MeasureString(Text地耐力その他.Text, objFont, 5000, sf)
+        g.DrawString(Text地耐力その他.Text, objFont, Brushes.Black, CSng(PLeft + 172 - sz.Width), hlf - sz.Height / 2)
+        hlf = hlf + 2.5
+        objPen.Width = 0.3
+        g.DrawLine(objPen, CSng(PLeft), hlf, CSng(PLeft + 180), hlf)
+        g.DrawLine(objPen, CSng(PLeft), top, CSng(PLeft), hlf)
+        g.DrawLine(objPen, CSng(PLeft + 180), top, CSng(PLeft + 180), hlf)
+        objPen.Width = 0.1
+        g.DrawLine(objPen, CSng(PLeft + 105), top, CSng(PLeft + 105), hlf)
+        g.DrawLine(objPen, CSng(PLeft + 140), top, CSng(PLeft + 140), hlf)
+        Exit Sub
+PRTERR:
+        objFont = New Font(ml.Ό(), 72, FontStyle.Bold)
+        sz = g.MeasureString(ml.nxn(), objFont, 5000, sf)
+        g.DrawString(ml.nxn(), objFont, Brushes.Gray, CSng(105 - sz.Width / 2), CSng(PTop + 140 - sz.Height / 2))
+    End Sub
+
+    ''' <summary>
+    ''' The text of the index-1 or index-2 box, or "" for index 0.
+    ''' </summary>
+    Private Function 階別重量(ByVal t1 As TextBox, ByVal t2 As TextBox, ByVal idx As Integer) As String
+        If idx = 1 Then Return t1.Text
+        If idx = 2 Then Return t2.Text
+        Return ""
+    End Function
+
 End Class
