@@ -671,9 +671,8 @@ On Error GoTo Label1
 
                         Call tag()
                         If Checkベタ基礎層せん断力.Checked = True Then
-                            ' Shear uses プリンタ計算量入力 here instead of Call_Cad(1013). No Graphics
-                            ' object is passed to it.
-                            My.Forms.maincad.プリンタ計算量入力()
+                            ' Shear uses プリンタ計算量入力 here instead of Call_Cad(1013).
+                            My.Forms.maincad.プリンタ計算量入力(e.Graphics)
                             Call tag()
                             If _
                                          Checkベタ基礎水平荷重算定.Checked = False And _
@@ -1572,7 +1571,7 @@ On Error GoTo Label1
 
                         Call tag()
                         If Checkベタ基礎層せん断力.Checked = True Then
-                            My.Forms.maincad.プリンタ計算量入力()
+                            My.Forms.maincad.プリンタ計算量入力(e.Graphics)
                             Call tag()
                             If _
                                          Checkベタ基礎水平荷重算定.Checked = False And _
@@ -1849,7 +1848,7 @@ Label1:
     Private Sub Call_Cad(ByVal code As Integer, ByVal g As Graphics)
         Select Case code
             Case 1013
-                My.Forms.maincad.プリンタ計算量入力()
+                My.Forms.maincad.プリンタ計算量入力(g)
             Case 1015
                 ベタ基礎荷重表印刷(g)
             Case 1017

@@ -789,4 +789,19 @@ PRTERR:
         Return ""
     End Function
 
+    ''' <summary>
+    ''' Storey-shear section of the mat-foundation print: the storey-shear group (weights, ΣW, α,
+    ''' Ai, C, Q and the required wall amounts of every storey) is drawn as it stands on screen,
+    ''' scaled to the 180 mm table width below the header at PLeft and PTop.
+    ''' </summary>
+    Sub プリンタ計算量入力(ByVal g As Graphics)
+        Dim bmp As Bitmap
+        If Group層せん断力1.Width <= 0 Or Group層せん断力1.Height <= 0 Then Exit Sub
+        bmp = New Bitmap(Group層せん断力1.Width, Group層せん断力1.Height)
+        Group層せん断力1.DrawToBitmap(bmp, New Rectangle(0, 0, bmp.Width, bmp.Height))
+        g.PageUnit = GraphicsUnit.Millimeter
+        g.DrawImage(bmp, CSng(mh.PLeft), CSng(mh.PTop + 10), 180.0!, CSng(180 * bmp.Height / bmp.Width))
+        bmp.Dispose()
+    End Sub
+
 End Class
