@@ -197,8 +197,8 @@ Partial Public Class maincad
         mh.SinCount = mh.SinCount + ListBox1.Items.Count
         mh.XSinCount = ListBox1.Items.Count
         ' The grid must be fully rebuilt before the area and redraw steps run.
-        Call gh通り芯計算もれdk1()
-        Call gh床面積()
+        Call tll()
+        Call toy()
         Call GamenSaihyoji()
         Exit Sub
 
@@ -234,7 +234,7 @@ Partial Public Class maincad
         Next
 
         mh.HozonCHK = True
-        Call gh通り芯計算もれdk1()
+        Call tll()
         Call GamenSaihyoji()
 
         戻るToolStripMenuItem.Enabled = False '戻るを出来なくする
@@ -264,7 +264,7 @@ Partial Public Class maincad
         Next
 
         mh.HozonCHK = True
-        Call gh通り芯計算もれdk1()
+        Call tll()
         Call GamenSaihyoji()
 
         戻るToolStripMenuItem.Enabled = False '戻るを出来なくする
@@ -294,7 +294,7 @@ Partial Public Class maincad
         Next
 
         mh.HozonCHK = True
-        Call gh通り芯計算もれdk1()
+        Call tll()
         Call GamenSaihyoji()
         戻るToolStripMenuItem.Enabled = False '戻るを出来なくする
         ToolStrip戻る.Enabled = False '戻るを出来なくする
