@@ -12,7 +12,7 @@ Partial Public Class maincad
         If iix = False Then
             ma.mh.建物重量デフォルト値()
 
-            建物重量初期値()
+            toh()
 
             ma.mh.柱負担検討7()
 
