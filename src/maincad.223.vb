@@ -16,7 +16,7 @@ Partial Public Class maincad
         If iix = False Then
             ma.mh.建物重量デフォルト値()
 
-            建物重量初期値()
+            toh()
 
             ma.mh.柱負担検討7()
 
@@ -99,12 +99,12 @@ Partial Public Class maincad
             Exit Sub
         End If
 
-        ' Unlike the detailed reset, this path loads its form values through 建物重量初期値2 and does not
+        ' Unlike the detailed reset, this path loads its form values through mh.建物重量デフォルト値２ and does not
         ' copy storey heights into the bearing fields.
         If iix = False Then
             ma.mh.建物重量デフォルト値()
 
-            建物重量初期値2()
+            ma.mh.建物重量デフォルト値２()
 
             ma.mh.柱負担検討7()
         End If
