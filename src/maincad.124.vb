@@ -88,7 +88,7 @@ Partial Public Class maincad
                                         mh.JusikuBalMenseki(Jj, 0) = mh.JusikuBalMenseki(Jj, 0) + (Fix(0.4 * C2 * 10000) / 10000)
                                     ElseIf Ymina > PointX(0) Or Ymina > PointX(1) Or Ymina > PointX(2) Then
                                         SenHenkouC2 = 1
-                                        SenHenkou()
+                                        SenHenkou(PointX, PointY, SenHenkouC2)
                                         ' SenHenkou is called with SenHenkouC2 selecting the case.
                                         ' The two points it leaves in RanPointX and RanPointY
                                         ' start the outline, with the lower Y first.
@@ -152,7 +152,7 @@ Partial Public Class maincad
                                         mh.JusikuBalMenseki(Jj, 1) = mh.JusikuBalMenseki(Jj, 1) + (Fix(0.4 * C2 * 10000) / 10000)
                                     ElseIf Ymaxa < PointX(0) Or Ymaxa < PointX(1) Or Ymaxa < PointX(2) Then
                                         SenHenkouC2 = 2
-                                        SenHenkou()
+                                        SenHenkou(PointX, PointY, SenHenkouC2)
                                         If RanPointY(0) < RanPointY(1) Then
                                             Han1(0) = RanPointX(0)
                                             Hanr1(0) = RanPointY(0)
@@ -250,7 +250,7 @@ Partial Public Class maincad
                                         mh.JusikuBalMenseki(Jj, 2) = mh.JusikuBalMenseki(Jj, 2) + (Fix(0.4 * C2 * 10000) / 10000)
                                     ElseIf Ymina > PointY(0) Or Ymina > PointY(1) Or Ymina > PointY(2) Then
                                         SenHenkouC2 = 3
-                                        SenHenkou()
+                                        SenHenkou(PointX, PointY, SenHenkouC2)
                                         ' In this pass the two returned points are ordered by X
                                         ' instead of Y.
                                         If RanPointX(0) < RanPointX(1) Then
@@ -301,7 +301,7 @@ Partial Public Class maincad
                                         mh.JusikuBalMenseki(Jj, 3) = mh.JusikuBalMenseki(Jj, 3) + (Fix(0.4 * C2 * 10000) / 10000)
                                     ElseIf Ymaxa < PointY(0) Or Ymaxa < PointY(1) Or Ymaxa < PointY(2) Then
                                         SenHenkouC2 = 4
-                                        SenHenkou()
+                                        SenHenkou(PointX, PointY, SenHenkouC2)
                                         If RanPointX(0) < RanPointX(1) Then
                                             Han1(0) = RanPointX(0)
                                             Hanr1(0) = RanPointY(0)
@@ -364,5 +364,26 @@ Partial Public Class maincad
                 mh.JusikuBalMenseki(Lno, loopc) = Fix(mh.JusikuBalMenseki(Lno, loopc) * 100 + 0.9) / 100
             Next
         Next
+    End Sub
+
+    ''' <summary>
+    ''' Puts into RanPointX/RanPointY(0..1) the two points where the triangle px/py(0..2), closed
+    ''' by point 3, crosses the quarter line that c2 picks: 1 x = Ymina, 2 x = Ymaxa, 3 y = Ymina,
+    ''' 4 y = Ymaxa. Cases 1 and 3 keep the corners below the line, 2 and 4 those above it.
+    ''' </summary>
+    Private Sub SenHenkou(ByVal px() As Single, ByVal py() As Single, ByVal c2 As Integer)
+        If c2 = 1 Then
+            tCross(px, py, True, Ymina, False)
+        ElseIf c2 = 2 Then
+            tCross(px, py, True, Ymaxa, True)
+        ElseIf c2 = 3 Then
+            tCross(px, py, False, Ymina, False)
+        Else
+            tCross(px, py, False, Ymaxa, True)
+        End If
+        RanPointX(0) = CrossX(0)
+        RanPointY(0) = CrossY(0)
+        RanPointX(1) = CrossX(1)
+        RanPointY(1) = CrossY(1)
     End Sub
 End Class

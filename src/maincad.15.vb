@@ -629,26 +629,41 @@ Partial Public Class maincad
         If ma.mh.JikuHyoji = 0 Then
 
             ' The full redraw and the labels run only when JikuHyoji is 0. Otherwise only the
-            ' dimension lines are rebuilt by txc.
+            ' frame view is redrawn by tcr.
             Call GamenSaihyoji()
 
             ' Labels are written after GamenSaihyoji, only for WorkStyle 21, 22 and 31, and for
             ' WorkStyle 7 with Sankaku 1.
             If ma.mh.WorkStyle = 21 Or ma.mh.WorkStyle = 22 Or ma.mh.WorkStyle = 31 Then
-                txh_英字数字枠作成()
+                tox()
             ElseIf ma.mh.WorkStyle = 7 Then
 
                 If ma.mh.Sankaku = 1 Then
-                    txe_計算結果を記述_梁たわみ公式()
+                    tpe()
 
                 End If
             End If
         Else
-            txc_寸法線の作成_長円()
+            tcr()
         End If
         リドロー禁止 = False
 
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+    End Sub
+
+    ''' <summary>
+    ''' Opens a project through the file dialog with the auto-save timer stopped, then restarts
+    ''' the timer only when auto-save is on, as the other file commands do.
+    ''' </summary>
+    Private Sub 更新後の開始タイマー()
+        Timer2.Enabled = False
+        ファイル読込()
+        If ma.mh.JidoHozonChk = True Then
+            Timer2.Enabled = True
+        Else
+            Timer2.Enabled = False
+        End If
+        TimerStart = False
     End Sub
 
 End Class

@@ -46,6 +46,37 @@ Partial Public Class maincad
         GamenSaihyoji() : StatusHyoji()
     End Sub
 
+    ''' <summary>
+    ''' Shows the current snap mode in status label 4, as entering a floor does. Mode 3 names the
+    ''' selected division count. A PointStyle outside 0 to 6 leaves the label unchanged.
+    ''' </summary>
+    Private Sub StatusHyoji()
+        Select Case ma.mh.PointStyle
+            Case 3
+                If RadioButton２分割.Checked = True Then
+                    ToolStripStatusLabel4.Text = ma.ml.mxp()
+                ElseIf RadioButton３分割.Checked = True Then
+                    ToolStripStatusLabel4.Text = ma.ml.pis()
+                ElseIf RadioButton４分割.Checked = True Then
+                    ToolStripStatusLabel4.Text = ma.ml.pit()
+                ElseIf RadioButton６分割.Checked = True Then
+                    ToolStripStatusLabel4.Text = ma.ml.piu()
+                End If
+            Case 0
+                ToolStripStatusLabel4.Text = ma.ml.piv()
+            Case 1
+                ToolStripStatusLabel4.Text = ma.ml.piw()
+            Case 2
+                ToolStripStatusLabel4.Text = ma.ml.pix()
+            Case 5
+                ToolStripStatusLabel4.Text = ma.ml.piy()
+            Case 6
+                ToolStripStatusLabel4.Text = ma.ml.piz()
+            Case 4
+                ToolStripStatusLabel4.Text = ma.ml.pja()
+        End Select
+    End Sub
+
     Private Sub ButtonＤＸＦ図面_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonＤＸＦ図面.Click
         ' A zero or non-numeric grid unit blocks the switch into drawing mode before any project
         ' field is copied.
@@ -414,6 +445,35 @@ Partial Public Class maincad
 
     End Sub
 
+    ''' <summary>
+    ''' Stores the folder settings in their KankyoSettei slots (45 to 49, as on closing) and writes
+    ''' the settings file at once, so a folder change survives without a normal exit.
+    ''' </summary>
+    Private Sub FolderSetteiHozon()
+        Dim fName As String = ""
+        Dim fn As Integer
+
+        ma.mh.KankyoSettei(45) = ma.mh.DATADRIVE
+        ma.mh.KankyoSettei(46) = ma.mh.DXFDRIVE
+        ma.mh.KankyoSettei(47) = ma.mh.TaihiDRIVE
+        ma.mh.KankyoSettei(48) = ma.mh.K2DATADRIVE
+        ma.mh.KankyoSettei(49) = ma.mh.WallstatDRIVE
+
+        fName = ma.mh.KihonFolder & ma.ml.µЭ()
+        ' Binary writes do not shorten a file, so the old one goes first.
+        If Dir(fName) <> "" Then
+            If ma.mh.FozonHenkoChk2 Then
+                File.Delete(fName)
+            Else
+                Kill(fName)
+            End If
+        End If
+        fn = FreeFile()
+        FileOpen(fn, fName, OpenMode.Binary, OpenAccess.Write)
+        FilePut(fn, ma.mh.KankyoSettei)
+        FileClose(fn)
+    End Sub
+
     Private Sub 退避フォルダToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles 退避フォルダToolStripMenuItem.Click
         Dim ATenpuStr As String = ""
         Dim buf2 As String = ""
@@ -542,9 +602,9 @@ Partial Public Class maincad
         ma.mh.FileNew()
         Shokika = False
 
-        SyokiHyoji()
+        tgy()
 
-        ' Set after SyokiHyoji, so this name is the one that remains.
+        ' Set after tgy, so this name is the one that remains.
         ma.mh.FileName = ma.ml.ogx()
 
         ファイルToolStripMenuItem.Enabled = True

@@ -375,8 +375,8 @@ MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button
 
         For w_CNT = 0 To mh.LineCount
             ' The clearing test is wider than the trigger above: it has no upper bound of 4 and
-            ' also takes any line whose column 0 is 8. Rows are zeroed in place across columns 0
-            ' to 15, so LineCount and row positions stay the same.
+            ' also takes any line whose column 0 is 8. Rows are zeroed across columns 0 to 15,
+            ' and tll then packs them out of the table.
             If mh.CadData(w_CNT, 8) >= mh.Kaidate + 2 Or mh.CadData(w_CNT, 0) = 8 Then
                 For w_CNT2 = 0 To 15
                     mh.CadData(w_CNT, w_CNT2) = 0
@@ -386,7 +386,7 @@ MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button
 
         mh.HozonCHK = True
 
-        WorktblEDIT()
+        tll()
 
         GamenSaihyoji()
 

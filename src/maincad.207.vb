@@ -417,6 +417,14 @@ err_lbl:
         MessageBox.Show(ml.obm, ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
         Exit Sub
     End Sub
+
+    ''' <summary>
+    ''' Puts the working directory back at the program's own folder before printing, since the
+    ''' file dialogs leave it at the last folder browsed.
+    ''' </summary>
+    Private Sub ディレクトリ頭に()
+        System.IO.Directory.SetCurrentDirectory(Application.StartupPath)
+    End Sub
 #End Region
 
 

@@ -230,4 +230,36 @@ Partial Public Class maincad
         Console.Beep()
     End Sub
 
+    ''' <summary>
+    ''' Sets imv to the first wall (type 4) on the current storey whose box, padded by 60 on every
+    ''' side, holds the click (imq, imr). imv stays 0 when no wall is hit.
+    ''' </summary>
+    Private Sub 壁検索座標()
+        Dim aa As Integer
+        Dim axx1, ayy1, axx2, ayy2 As Single
+
+        For aa = 1 To mh.LineCount
+            If mh.CadData(aa, 8) = mh.Kaisu And mh.CadData(aa, 0) = 4 Then
+                If mh.CadData(aa, 1) < mh.CadData(aa, 3) Then
+                    axx1 = mh.CadData(aa, 1) - 60
+                    axx2 = mh.CadData(aa, 3) + 60
+                Else
+                    axx1 = mh.CadData(aa, 3) - 60
+                    axx2 = mh.CadData(aa, 1) + 60
+                End If
+                If mh.CadData(aa, 2) < mh.CadData(aa, 4) Then
+                    ayy1 = mh.CadData(aa, 2) - 60
+                    ayy2 = mh.CadData(aa, 4) + 60
+                Else
+                    ayy1 = mh.CadData(aa, 4) - 60
+                    ayy2 = mh.CadData(aa, 2) + 60
+                End If
+                If axx1 < imq And imq < axx2 And ayy1 < imr And imr < ayy2 Then
+                    imv = aa
+                    Exit Sub
+                End If
+            End If
+        Next
+    End Sub
+
 End Class

@@ -345,4 +345,12 @@ Partial Public Class maincad
         UpdateDisplay()
     End Sub
 
+    ''' <summary>
+    ''' Shows the edited wall spec: redraws the special wall table and then the plan, whose wall
+    ''' labels carry the multipliers.
+    ''' </summary>
+    Private Sub UpdateDisplay()
+        teo()
+        GamenSaihyoji()
+    End Sub
 End Class

@@ -22,8 +22,8 @@ Partial Public Class maincad
         ymin = 0
         ymax = 0
 
-        ' Sections from an earlier run (type 14, in both directions) are zeroed in place, not
-        ' removed. LineCount does not shrink, and the new sections are appended after them.
+        ' Sections from an earlier run (type 14, in both directions) are zeroed here, and tll
+        ' then packs them out of the table before the new sections are appended.
         For tteno = 0 To mh.LineCount
             If mh.CadData(tteno, 0) = 14 Then
                 For tzukan = 0 To 15
@@ -34,7 +34,7 @@ Partial Public Class maincad
 
         mh.HozonCHK = True      'データ編集の時にセーブの確認をする
 
-        Call linemokuji()
+        Call tll()
         ListBox1.Items.Clear()
 
 

@@ -178,9 +178,9 @@ Partial Public Class maincad
         Me.GroupBox2.Enabled = False
         Me.ToolStrip1.Enabled = False
         main_bord.Enabled = False
-        Call Tachiagesettei()
-        Call TBKouinnjikken()
-        Call TekiyouTenpukanrennoDann()
+        Call tdr()
+        Call tdq()
+        Call tds()
         SankozuSansyo.Show()
 
 

@@ -1156,7 +1156,7 @@ TAIKENBAN:
 
             End If
 
-            Call 壁検定図面ファイル名作成()
+            Call tlx()
 
             If FormNameChk = False Then
                 Me.Text = ml.ishiki0 & Komoku(0)
@@ -1333,5 +1333,64 @@ NOFUNC:
         AP終了Chk = True
         Application.Exit()
 
+    End Sub
+
+    ''' <summary>
+    ''' Checks the radio of the seismic region group that matches the region coefficient held in
+    ''' WTiikiKeisu. A value outside 0.7, 0.8, 0.9, 1.0 and 1.2 checks none.
+    ''' </summary>
+    Private Sub SET_地域グループ()
+        If Val(WTiikiKeisu) = 1.2 Then
+            Radio地域係数12.Checked = True
+        ElseIf Val(WTiikiKeisu) = 1.0 Then
+            Radio地域係数10.Checked = True
+        ElseIf Val(WTiikiKeisu) = 0.9 Then
+            Radio地域係数09.Checked = True
+        ElseIf Val(WTiikiKeisu) = 0.8 Then
+            Radio地域係数08.Checked = True
+        ElseIf Val(WTiikiKeisu) = 0.7 Then
+            Radio地域係数07.Checked = True
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Checks the special wall memo file that the spec panel reads back as a two-element Object
+    ''' array (Button壁仕メモ_Click writes it). A file that does not read back in that layout is
+    ''' removed, so the panel shows an empty memo instead of failing.
+    ''' </summary>
+    Private Sub check_futei_memo()
+        Dim Temp(1) As Object
+        Dim fn As Integer
+        If Dir(KihonFolder & ml.pan()) = "" Then Exit Sub
+        fn = FreeFile()
+        Try
+            FileOpen(fn, KihonFolder & ml.pan(), OpenMode.Binary, OpenAccess.Read)
+            FileGet(fn, Temp)
+            FileClose(fn)
+        Catch ex As Exception
+            FileClose(fn)
+            System.IO.File.Delete(KihonFolder & ml.pan())
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Enables the storey buttons of the toolbar for the number of storeys in WKaidate, as a
+    ''' project load does.
+    ''' </summary>
+    Private Sub ToolStrip襖塗装表示()
+        Select Case WKaidate
+            Case 0
+                ToolStrip１階.Enabled = True
+                ToolStrip２階.Enabled = False
+                ToolStrip３階.Enabled = False
+            Case 1
+                ToolStrip１階.Enabled = True
+                ToolStrip２階.Enabled = True
+                ToolStrip３階.Enabled = False
+            Case 2
+                ToolStrip１階.Enabled = True
+                ToolStrip２階.Enabled = True
+                ToolStrip３階.Enabled = True
+        End Select
     End Sub
 End Class

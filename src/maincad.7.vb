@@ -327,6 +327,13 @@ myerr:
     End Sub
 
     ''' <summary>
+    ''' Puts the plan board back to its plain window background before it is redrawn.
+    ''' </summary>
+    Private Sub BackColorShokika()
+        main_bord.BackColor = Color.FromKnownColor(KnownColor.Window)
+    End Sub
+
+    ''' <summary>
     ''' Besides resizing, this also runs on every key press in Text外壁仕上重量25, so the whole layout and
     ''' redraw below repeat per keystroke.
     ''' </summary>
