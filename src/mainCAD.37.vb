@@ -168,6 +168,42 @@ Partial Public Class maincad
 
     End Sub
 
+    ''' <summary>
+    ''' After a spec row has been copied into row SgKab複写予定, the special walls that use that row
+    ''' take its values again by the plain recalculation of ApplyWallSpec, and the spec table and
+    ''' the plan are redrawn.
+    ''' </summary>
+    Private Sub Kabecopy()
+        Dim i As Integer
+        Dim t As Integer = Val(SgKab複写予定)
+
+        For i = 1 To LineCount
+            If CadData(i, 0) = 4 AndAlso (CadData(i, 10) = 30 And Val(CadData(i, 15)) - 1 = t) Then
+                CadData(i, 5) = 0
+                CadData(i, 6) = 0
+                CadData(i, 9) = Val(KabeYoso(t, 6))
+                CadData(i, 13) = 0
+                If TokusyuKabeNkeisanChk = True And Val(KabeYoso(t, 8)) > 5 And Val(KabeYoso(t, 9)) = 0 Then
+                    CadData(i, 13) = Val(KabeYoso(t, 8))
+                ElseIf Val(KabeYoso(t, 9)) = 1 And Val(KabeYoso(t, 6)) < Val(KabeYoso(t, 13)) Then
+                    CadData(i, 13) = Val(KabeYoso(t, 13))
+                End If
+                ' Brace codes 2, 5 and 8 pair with spec codes 1, 4 and 7, as in ApplyWallSpec.
+                If KabeYoso(t, 7) = 1 And (CadData(i, 11) = 2 Or CadData(i, 11) = 5 Or CadData(i, 11) = 8) Then
+                    CadData(i, 11) = 2
+                ElseIf KabeYoso(t, 7) = 4 And (CadData(i, 11) = 2 Or CadData(i, 11) = 5 Or CadData(i, 11) = 8) Then
+                    CadData(i, 11) = 5
+                ElseIf KabeYoso(t, 7) = 7 And (CadData(i, 11) = 2 Or CadData(i, 11) = 5 Or CadData(i, 11) = 8) Then
+                    CadData(i, 11) = 8
+                Else
+                    CadData(i, 11) = KabeYoso(t, 7)
+                End If
+            End If
+        Next
+        teo()
+        GamenSaihyoji()
+    End Sub
+
     Private Sub Check筋かい切替_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check筋かい切替.CheckedChanged
         ' Turning bracing on gives row 3's slot to the bracing rating: row 3 is cleared and
         ' locked, and Label壁仕倍率４ shows the rating.

@@ -1596,4 +1596,14 @@ Partial Public Class maincad
         End Select
     End Sub
 
+    ''' <summary>
+    ''' Takes the restore point for the storey being entered: undo goes back no further than the
+    ''' rows that exist now, so its buttons start disabled.
+    ''' </summary>
+    Private Sub 床データ復元取得()
+        mh.WorkLineCount = mh.LineCount
+        戻るToolStripMenuItem.Enabled = False
+        ToolStrip戻る.Enabled = False
+    End Sub
+
 End Class

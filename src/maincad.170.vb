@@ -889,4 +889,11 @@ kaisu1:
 
         Panel設計概要.Visible = True
     End Sub
+
+    ''' <summary>
+    ''' Brings the tab control back to its first page before a project is read into it.
+    ''' </summary>
+    Private Sub Tabcel_Load()
+        If TabControl1.TabPages.Count > 0 Then TabControl1.SelectedIndex = 0
+    End Sub
 End Class

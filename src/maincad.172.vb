@@ -476,6 +476,16 @@ Label_END:
 Label_CLOSE:
         Me.Close()
     End Sub
+
+    ''' <summary>
+    ''' Closes the reference drawing window if one is still open after a load, since its figures
+    ''' belong to the project that was replaced.
+    ''' </summary>
+    Private Sub SankoFOMU()
+        If mh.SankoFormChk = True Then
+            My.Forms.SankozuSansyo.Close()
+        End If
+    End Sub
 #End Region
 #Region "CAD図を新規ファイル外部DataImport"
     ''' <summary>
@@ -652,6 +662,18 @@ Label_END:
         ToolStrip1.Enabled = True
         main_bord.Enabled = True
         TabControl1.Enabled = True
+    End Sub
+
+    ''' <summary>
+    ''' Shows a drawing imported into frame view 1 or 2 and reopens the edit, axis edit, view and
+    ''' print menus, as the back-data branch does for the plan.
+    ''' </summary>
+    Private Sub JIKUHYOJIGENGO()
+        tcs()
+        編集ToolStripMenuItem.Enabled = True
+        通り芯編集ToolStripMenuItem.Enabled = True
+        表示ToolStripMenuItem.Enabled = True
+        印刷ToolStripMenuItem.Enabled = True
     End Sub
 #End Region
 #Region "実行中の　新規開く=＝●開く　からCAD図を新規"
