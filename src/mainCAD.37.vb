@@ -29,7 +29,7 @@ Partial Public Class maincad
             End If
             ' On success, control falls through to the closing steps below, which hide the panel
             ' and re-enable the menus.
-            Call ApplyWallSpec()
+            Call KabeShiyouRangeChk()
 
         ElseIf sender.Tag = 2 Then
 

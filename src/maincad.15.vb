@@ -651,19 +651,4 @@ Partial Public Class maincad
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
     End Sub
 
-    ''' <summary>
-    ''' Opens a project through the file dialog with the auto-save timer stopped, then restarts
-    ''' the timer only when auto-save is on, as the other file commands do.
-    ''' </summary>
-    Private Sub 更新後の開始タイマー()
-        Timer2.Enabled = False
-        ファイル読込()
-        If ma.mh.JidoHozonChk = True Then
-            Timer2.Enabled = True
-        Else
-            Timer2.Enabled = False
-        End If
-        TimerStart = False
-    End Sub
-
 End Class
