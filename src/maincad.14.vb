@@ -10,6 +10,16 @@ Partial Public Class maincad
     Private jiPH As Single
 
     ''' <summary>
+    ''' Takes the restore point for the storey being entered: undo goes back no further than the
+    ''' rows that exist now, so its buttons start disabled.
+    ''' </summary>
+    Private Sub 床データ復元取得()
+        mh.WorkLineCount = mh.LineCount
+        戻るToolStripMenuItem.Enabled = False
+        ToolStrip戻る.Enabled = False
+    End Sub
+
+    ''' <summary>
     ''' One handler serves all nine view buttons. The value read from the sender through the
     ''' property named by kff() picks the view. The first Select does the per-view entry work. The
     ''' second Select does the shared layout for floor plans 16 to 18 and axis-frame tables 20 to
@@ -1594,16 +1604,6 @@ Partial Public Class maincad
                     Group小屋太陽Ｐ.Visible = False
                 End If
         End Select
-    End Sub
-
-    ''' <summary>
-    ''' Takes the restore point for the storey being entered: undo goes back no further than the
-    ''' rows that exist now, so its buttons start disabled.
-    ''' </summary>
-    Private Sub 床データ復元取得()
-        mh.WorkLineCount = mh.LineCount
-        戻るToolStripMenuItem.Enabled = False
-        ToolStrip戻る.Enabled = False
     End Sub
 
 End Class

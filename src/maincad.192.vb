@@ -196,10 +196,9 @@ Partial Public Class maincad
         Next j
         mh.SinCount = mh.SinCount + ListBox1.Items.Count
         mh.XSinCount = ListBox1.Items.Count
-        ' tll tidies the rebuilt grid (duplicates out, X/Y counts) before tgh derives the floor
-        ' sections from it and the plan is redrawn.
-        Call tll()
-        Call tgh()
+        ' The grid must be fully rebuilt before the area and redraw steps run.
+        Call gh通り芯計算もれdk1()
+        Call gh床面積()
         Call GamenSaihyoji()
         Exit Sub
 
@@ -221,7 +220,8 @@ Partial Public Class maincad
             Exit Sub
         End If
 
-        ' Matching rows are zeroed here, and tll then packs them out of CadData.
+        ' Matching rows are zeroed in place and LineCount is not reduced, so the cleared rows stay
+        ' in CadData with type 0.
         For i = 0 To mh.LineCount
             ' Only floor-zone rows (type 14) on the current storey (column 8) with the current
             ' zone direction (column 6) are cleared.
@@ -234,7 +234,7 @@ Partial Public Class maincad
         Next
 
         mh.HozonCHK = True
-        Call tll()
+        Call gh通り芯計算もれdk1()
         Call GamenSaihyoji()
 
         戻るToolStripMenuItem.Enabled = False '戻るを出来なくする
@@ -264,7 +264,7 @@ Partial Public Class maincad
         Next
 
         mh.HozonCHK = True
-        Call tll()
+        Call gh通り芯計算もれdk1()
         Call GamenSaihyoji()
 
         戻るToolStripMenuItem.Enabled = False '戻るを出来なくする
@@ -294,7 +294,7 @@ Partial Public Class maincad
         Next
 
         mh.HozonCHK = True
-        Call tll()
+        Call gh通り芯計算もれdk1()
         Call GamenSaihyoji()
         戻るToolStripMenuItem.Enabled = False '戻るを出来なくする
         ToolStrip戻る.Enabled = False '戻るを出来なくする

@@ -22,7 +22,7 @@ Partial Public Class maincad
                 ' Cleared rows hold 0 in column 0, so they match again only when Kaisu is 0.
                 If Val(KabetyoData(i, 0)) = Kaisu Then
                     num = num + 1
-                    ' Rows are zeroed here, and tlq then packs them out and lowers KabetyoCount.
+                    ' Rows are zeroed in place rather than removed, so KabetyoCount is unchanged.
                     ' Columns 0 to 9 must exist in every row.
                     For j As Integer = 0 To 9
                         KabetyoData(i, j) = 0
@@ -31,7 +31,7 @@ Partial Public Class maincad
             Next i
             ' The display is refreshed only when at least one row on this floor was cleared.
             If num > 0 Then
-                tlq()
+                RefreshKabetyoData()
                 GamenSaihyoji()
             Else
                 MessageBox.Show(ml.NoWallLinesMessage, ml.InfoCaption, _
