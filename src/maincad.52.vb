@@ -161,6 +161,15 @@ Partial Public Class maincad
         MaxKaberituMenseki(3, 1) = 壁率壁面積(3, 1)
     End Sub
 
+    ''' <summary>
+    ''' Overlap check of the walls, as 壁重複整理 runs it: KabeSeiri11 fills the split code in
+    ''' column 12 that KabeSeiri12 compares, and KabeSeiri12 warns about the first overlap found.
+    ''' </summary>
+    Private Sub Ｔ重ねチェック()
+        mh.KabeSeiri11()
+        mh.KabeSeiri12()
+    End Sub
+
     Private Sub Numeric１階壁率面積上_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _
     Numeric１階壁率面積上.ValueChanged,
     Numeric１階壁率面積下.ValueChanged,

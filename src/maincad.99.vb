@@ -267,6 +267,14 @@ Partial Public Class maincad
     End Sub
 
     ''' <summary>
+    ''' Hands the routines of this region the drawing surface they write to (cad): the plan
+    ''' board's graphics that GamenSaihyoji last made (iny).
+    ''' </summary>
+    Private Sub JuusinDeta()
+        cad = iny
+    End Sub
+
+    ''' <summary>
     ''' This draws only the grey dashed offset lines for the current floor, with no markers, labels
     ''' or filters.
     ''' </summary>
