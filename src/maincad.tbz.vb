@@ -3941,114 +3941,126 @@ Partial Public Class maincad
         Me.GroupBox1.Controls.Add(Me.RadioButton面積ライン)
         Me.GroupBox1.Location = New System.Drawing.Point(9, 49)
         Me.GroupBox1.Name = "GroupBox1"
-        Me.GroupBox1.Size = New System.Drawing.Size(802, 65)
+        Me.GroupBox1.Size = New System.Drawing.Size(55, 175)
         Me.GroupBox1.Text = "GroupBox1"
         '
         'RadioButton床剛性
         '
-        Me.RadioButton床剛性.Location = New System.Drawing.Point(6, 19)
+        Me.RadioButton床剛性.Location = New System.Drawing.Point(4, 10)
         Me.RadioButton床剛性.Name = "RadioButton床剛性"
-        Me.RadioButton床剛性.AutoSize = True
-        Me.RadioButton床剛性.Size = New System.Drawing.Size(56, 16)
+        Me.RadioButton床剛性.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton床剛性.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton床剛性.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton床剛性.Text = "床剛性"
         Me.RadioButton床剛性.Tag = "11"
         '
         'RadioButton負担
         '
-        Me.RadioButton負担.Location = New System.Drawing.Point(68, 19)
+        Me.RadioButton負担.Location = New System.Drawing.Point(27, 10)
         Me.RadioButton負担.Name = "RadioButton負担"
-        Me.RadioButton負担.AutoSize = True
-        Me.RadioButton負担.Size = New System.Drawing.Size(44, 16)
+        Me.RadioButton負担.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton負担.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton負担.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton負担.Text = "負担"
         Me.RadioButton負担.Tag = "9"
         '
         'RadioButton準耐力壁
         '
-        Me.RadioButton準耐力壁.Location = New System.Drawing.Point(118, 19)
+        Me.RadioButton準耐力壁.Location = New System.Drawing.Point(4, 33)
         Me.RadioButton準耐力壁.Name = "RadioButton準耐力壁"
-        Me.RadioButton準耐力壁.AutoSize = True
-        Me.RadioButton準耐力壁.Size = New System.Drawing.Size(68, 16)
+        Me.RadioButton準耐力壁.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton準耐力壁.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton準耐力壁.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton準耐力壁.Text = "準耐力壁"
         Me.RadioButton準耐力壁.Tag = "10"
         '
         'RadioButton耐力壁線
         '
-        Me.RadioButton耐力壁線.Location = New System.Drawing.Point(192, 19)
+        Me.RadioButton耐力壁線.Location = New System.Drawing.Point(27, 33)
         Me.RadioButton耐力壁線.Name = "RadioButton耐力壁線"
-        Me.RadioButton耐力壁線.AutoSize = True
-        Me.RadioButton耐力壁線.Size = New System.Drawing.Size(68, 16)
+        Me.RadioButton耐力壁線.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton耐力壁線.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton耐力壁線.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton耐力壁線.Text = "耐力壁線"
         Me.RadioButton耐力壁線.Tag = "12"
         '
         'RadioButton部屋線消去
         '
-        Me.RadioButton部屋線消去.Location = New System.Drawing.Point(266, 19)
+        Me.RadioButton部屋線消去.Location = New System.Drawing.Point(4, 56)
         Me.RadioButton部屋線消去.Name = "RadioButton部屋線消去"
-        Me.RadioButton部屋線消去.AutoSize = True
-        Me.RadioButton部屋線消去.Size = New System.Drawing.Size(80, 16)
+        Me.RadioButton部屋線消去.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton部屋線消去.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton部屋線消去.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton部屋線消去.Text = "部屋線消去"
         Me.RadioButton部屋線消去.Tag = "6"
         '
         'RadioButton小屋裏物置
         '
-        Me.RadioButton小屋裏物置.Location = New System.Drawing.Point(352, 19)
+        Me.RadioButton小屋裏物置.Location = New System.Drawing.Point(27, 56)
         Me.RadioButton小屋裏物置.Name = "RadioButton小屋裏物置"
-        Me.RadioButton小屋裏物置.AutoSize = True
-        Me.RadioButton小屋裏物置.Size = New System.Drawing.Size(80, 16)
+        Me.RadioButton小屋裏物置.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton小屋裏物置.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton小屋裏物置.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton小屋裏物置.Text = "小屋裏物置"
         Me.RadioButton小屋裏物置.Tag = "5"
         '
         'RadioButton床面積入力
         '
-        Me.RadioButton床面積入力.Location = New System.Drawing.Point(438, 19)
+        Me.RadioButton床面積入力.Location = New System.Drawing.Point(4, 79)
         Me.RadioButton床面積入力.Name = "RadioButton床面積入力"
-        Me.RadioButton床面積入力.AutoSize = True
-        Me.RadioButton床面積入力.Size = New System.Drawing.Size(80, 16)
+        Me.RadioButton床面積入力.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton床面積入力.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton床面積入力.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton床面積入力.Text = "床面積入力"
         Me.RadioButton床面積入力.Tag = "8"
         '
         'RadioButton梁入力
         '
-        Me.RadioButton梁入力.Location = New System.Drawing.Point(524, 19)
+        Me.RadioButton梁入力.Location = New System.Drawing.Point(27, 79)
         Me.RadioButton梁入力.Name = "RadioButton梁入力"
-        Me.RadioButton梁入力.AutoSize = True
-        Me.RadioButton梁入力.Size = New System.Drawing.Size(56, 16)
+        Me.RadioButton梁入力.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton梁入力.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton梁入力.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton梁入力.Text = "梁入力"
         Me.RadioButton梁入力.Tag = "4"
         '
         'RadioButton柱入力
         '
-        Me.RadioButton柱入力.Location = New System.Drawing.Point(586, 19)
+        Me.RadioButton柱入力.Location = New System.Drawing.Point(4, 102)
         Me.RadioButton柱入力.Name = "RadioButton柱入力"
-        Me.RadioButton柱入力.AutoSize = True
-        Me.RadioButton柱入力.Size = New System.Drawing.Size(56, 16)
+        Me.RadioButton柱入力.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton柱入力.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton柱入力.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton柱入力.Text = "柱入力"
         Me.RadioButton柱入力.Tag = "3"
         '
         'RadioButton通り芯入力
         '
-        Me.RadioButton通り芯入力.Location = New System.Drawing.Point(648, 19)
+        Me.RadioButton通り芯入力.Location = New System.Drawing.Point(27, 102)
         Me.RadioButton通り芯入力.Name = "RadioButton通り芯入力"
-        Me.RadioButton通り芯入力.AutoSize = True
-        Me.RadioButton通り芯入力.Size = New System.Drawing.Size(80, 16)
+        Me.RadioButton通り芯入力.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton通り芯入力.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton通り芯入力.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton通り芯入力.Text = "通り芯入力"
         Me.RadioButton通り芯入力.Tag = "7"
         '
         'RadioButton壁入力
         '
-        Me.RadioButton壁入力.Location = New System.Drawing.Point(734, 19)
+        Me.RadioButton壁入力.Location = New System.Drawing.Point(4, 125)
         Me.RadioButton壁入力.Name = "RadioButton壁入力"
-        Me.RadioButton壁入力.AutoSize = True
-        Me.RadioButton壁入力.Size = New System.Drawing.Size(56, 16)
+        Me.RadioButton壁入力.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton壁入力.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton壁入力.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton壁入力.Text = "壁入力"
         Me.RadioButton壁入力.Tag = "2"
         '
         'RadioButton床入力
         '
-        Me.RadioButton床入力.Location = New System.Drawing.Point(6, 41)
+        Me.RadioButton床入力.Location = New System.Drawing.Point(27, 125)
         Me.RadioButton床入力.Name = "RadioButton床入力"
-        Me.RadioButton床入力.AutoSize = True
-        Me.RadioButton床入力.Size = New System.Drawing.Size(56, 16)
+        Me.RadioButton床入力.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton床入力.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton床入力.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton床入力.Text = "床入力"
         Me.RadioButton床入力.Tag = "1"
         '
@@ -4124,530 +4136,588 @@ Partial Public Class maincad
         Me.GroupBox2.Controls.Add(Me.RadioButton境界線)
         Me.GroupBox2.Controls.Add(Me.RadioButton等分割)
         Me.GroupBox2.Controls.Add(Me.RadioButton準壁7)
-        Me.GroupBox2.Location = New System.Drawing.Point(9, 400)
+        Me.GroupBox2.Location = New System.Drawing.Point(9, 226)
         Me.GroupBox2.Name = "GroupBox2"
-        Me.GroupBox2.Size = New System.Drawing.Size(805, 153)
+        Me.GroupBox2.Size = New System.Drawing.Size(55, 130)
         Me.GroupBox2.Text = "GroupBox2"
         '
         'RadioButton特殊H
         '
-        Me.RadioButton特殊H.Location = New System.Drawing.Point(6, 19)
+        Me.RadioButton特殊H.Location = New System.Drawing.Point(4, 10)
         Me.RadioButton特殊H.Name = "RadioButton特殊H"
-        Me.RadioButton特殊H.AutoSize = True
-        Me.RadioButton特殊H.Size = New System.Drawing.Size(51, 16)
+        Me.RadioButton特殊H.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton特殊H.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton特殊H.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊H.Text = "特殊H"
         Me.RadioButton特殊H.Tag = "20"
         '
         'RadioButton特殊G
         '
-        Me.RadioButton特殊G.Location = New System.Drawing.Point(63, 19)
+        Me.RadioButton特殊G.Location = New System.Drawing.Point(27, 10)
         Me.RadioButton特殊G.Name = "RadioButton特殊G"
-        Me.RadioButton特殊G.AutoSize = True
-        Me.RadioButton特殊G.Size = New System.Drawing.Size(51, 16)
+        Me.RadioButton特殊G.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton特殊G.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton特殊G.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊G.Text = "特殊G"
         Me.RadioButton特殊G.Tag = "21"
         '
         'RadioButton特殊F
         '
-        Me.RadioButton特殊F.Location = New System.Drawing.Point(120, 19)
+        Me.RadioButton特殊F.Location = New System.Drawing.Point(4, 33)
         Me.RadioButton特殊F.Name = "RadioButton特殊F"
-        Me.RadioButton特殊F.AutoSize = True
-        Me.RadioButton特殊F.Size = New System.Drawing.Size(51, 16)
+        Me.RadioButton特殊F.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton特殊F.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton特殊F.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊F.Text = "特殊F"
         Me.RadioButton特殊F.Tag = "22"
         '
         'RadioButton特殊E
         '
-        Me.RadioButton特殊E.Location = New System.Drawing.Point(177, 19)
+        Me.RadioButton特殊E.Location = New System.Drawing.Point(27, 33)
         Me.RadioButton特殊E.Name = "RadioButton特殊E"
-        Me.RadioButton特殊E.AutoSize = True
-        Me.RadioButton特殊E.Size = New System.Drawing.Size(51, 16)
+        Me.RadioButton特殊E.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton特殊E.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton特殊E.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊E.Text = "特殊E"
         Me.RadioButton特殊E.Tag = "23"
         '
         'RadioButton特殊D
         '
-        Me.RadioButton特殊D.Location = New System.Drawing.Point(234, 19)
+        Me.RadioButton特殊D.Location = New System.Drawing.Point(4, 56)
         Me.RadioButton特殊D.Name = "RadioButton特殊D"
-        Me.RadioButton特殊D.AutoSize = True
-        Me.RadioButton特殊D.Size = New System.Drawing.Size(51, 16)
+        Me.RadioButton特殊D.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton特殊D.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton特殊D.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊D.Text = "特殊D"
         Me.RadioButton特殊D.Tag = "24"
         '
         'RadioButton特殊C
         '
-        Me.RadioButton特殊C.Location = New System.Drawing.Point(291, 19)
+        Me.RadioButton特殊C.Location = New System.Drawing.Point(27, 56)
         Me.RadioButton特殊C.Name = "RadioButton特殊C"
-        Me.RadioButton特殊C.AutoSize = True
-        Me.RadioButton特殊C.Size = New System.Drawing.Size(51, 16)
+        Me.RadioButton特殊C.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton特殊C.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton特殊C.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊C.Text = "特殊C"
         Me.RadioButton特殊C.Tag = "25"
         '
         'RadioButton特殊B
         '
-        Me.RadioButton特殊B.Location = New System.Drawing.Point(348, 19)
+        Me.RadioButton特殊B.Location = New System.Drawing.Point(4, 79)
         Me.RadioButton特殊B.Name = "RadioButton特殊B"
-        Me.RadioButton特殊B.AutoSize = True
-        Me.RadioButton特殊B.Size = New System.Drawing.Size(51, 16)
+        Me.RadioButton特殊B.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton特殊B.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton特殊B.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊B.Text = "特殊B"
         Me.RadioButton特殊B.Tag = "26"
         '
         'RadioButton特殊A
         '
-        Me.RadioButton特殊A.Location = New System.Drawing.Point(405, 19)
+        Me.RadioButton特殊A.Location = New System.Drawing.Point(27, 79)
         Me.RadioButton特殊A.Name = "RadioButton特殊A"
-        Me.RadioButton特殊A.AutoSize = True
-        Me.RadioButton特殊A.Size = New System.Drawing.Size(51, 16)
+        Me.RadioButton特殊A.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton特殊A.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton特殊A.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊A.Text = "特殊A"
         Me.RadioButton特殊A.Tag = "27"
         '
         'RadioButton制震金具
         '
-        Me.RadioButton制震金具.Location = New System.Drawing.Point(462, 19)
+        Me.RadioButton制震金具.Location = New System.Drawing.Point(4, 102)
         Me.RadioButton制震金具.Name = "RadioButton制震金具"
-        Me.RadioButton制震金具.AutoSize = True
-        Me.RadioButton制震金具.Size = New System.Drawing.Size(68, 16)
+        Me.RadioButton制震金具.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton制震金具.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton制震金具.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton制震金具.Text = "制震金具"
         Me.RadioButton制震金具.Tag = "28"
         '
         'RadioButton数値入力
         '
-        Me.RadioButton数値入力.Location = New System.Drawing.Point(536, 19)
+        Me.RadioButton数値入力.Location = New System.Drawing.Point(27, 102)
         Me.RadioButton数値入力.Name = "RadioButton数値入力"
-        Me.RadioButton数値入力.AutoSize = True
-        Me.RadioButton数値入力.Size = New System.Drawing.Size(68, 16)
+        Me.RadioButton数値入力.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton数値入力.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton数値入力.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton数値入力.Text = "数値入力"
         Me.RadioButton数値入力.Tag = "29"
         '
         'RadioButton特殊壁
         '
-        Me.RadioButton特殊壁.Location = New System.Drawing.Point(610, 19)
+        Me.RadioButton特殊壁.Location = New System.Drawing.Point(4, 125)
         Me.RadioButton特殊壁.Name = "RadioButton特殊壁"
-        Me.RadioButton特殊壁.AutoSize = True
-        Me.RadioButton特殊壁.Size = New System.Drawing.Size(56, 16)
+        Me.RadioButton特殊壁.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton特殊壁.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton特殊壁.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊壁.Text = "特殊壁"
         Me.RadioButton特殊壁.Tag = "30"
         '
         'RadioButton耐壁線
         '
-        Me.RadioButton耐壁線.Location = New System.Drawing.Point(672, 19)
+        Me.RadioButton耐壁線.Location = New System.Drawing.Point(27, 125)
         Me.RadioButton耐壁線.Name = "RadioButton耐壁線"
-        Me.RadioButton耐壁線.AutoSize = True
-        Me.RadioButton耐壁線.Size = New System.Drawing.Size(56, 16)
+        Me.RadioButton耐壁線.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton耐壁線.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton耐壁線.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton耐壁線.Text = "耐壁線"
         Me.RadioButton耐壁線.Tag = "31"
         '
         'RadioButton火打
         '
-        Me.RadioButton火打.Location = New System.Drawing.Point(734, 19)
+        Me.RadioButton火打.Location = New System.Drawing.Point(4, 148)
         Me.RadioButton火打.Name = "RadioButton火打"
-        Me.RadioButton火打.AutoSize = True
-        Me.RadioButton火打.Size = New System.Drawing.Size(44, 16)
+        Me.RadioButton火打.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton火打.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton火打.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton火打.Text = "火打"
         Me.RadioButton火打.Tag = "32"
         '
         'RadioButton多角入力
         '
-        Me.RadioButton多角入力.Location = New System.Drawing.Point(6, 41)
+        Me.RadioButton多角入力.Location = New System.Drawing.Point(27, 148)
         Me.RadioButton多角入力.Name = "RadioButton多角入力"
-        Me.RadioButton多角入力.AutoSize = True
-        Me.RadioButton多角入力.Size = New System.Drawing.Size(68, 16)
+        Me.RadioButton多角入力.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton多角入力.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton多角入力.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton多角入力.Text = "多角入力"
         Me.RadioButton多角入力.Tag = "33"
         '
         'RadioButton準壁6
         '
-        Me.RadioButton準壁6.Location = New System.Drawing.Point(80, 41)
+        Me.RadioButton準壁6.Location = New System.Drawing.Point(4, 171)
         Me.RadioButton準壁6.Name = "RadioButton準壁6"
-        Me.RadioButton準壁6.AutoSize = True
-        Me.RadioButton準壁6.Size = New System.Drawing.Size(51, 16)
+        Me.RadioButton準壁6.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton準壁6.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton準壁6.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton準壁6.Text = "準壁6"
         Me.RadioButton準壁6.Tag = "34"
         '
         'RadioButton準壁5
         '
-        Me.RadioButton準壁5.Location = New System.Drawing.Point(137, 41)
+        Me.RadioButton準壁5.Location = New System.Drawing.Point(27, 171)
         Me.RadioButton準壁5.Name = "RadioButton準壁5"
-        Me.RadioButton準壁5.AutoSize = True
-        Me.RadioButton準壁5.Size = New System.Drawing.Size(51, 16)
+        Me.RadioButton準壁5.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton準壁5.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton準壁5.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton準壁5.Text = "準壁5"
         Me.RadioButton準壁5.Tag = "35"
         '
         'RadioButton準壁4
         '
-        Me.RadioButton準壁4.Location = New System.Drawing.Point(194, 41)
+        Me.RadioButton準壁4.Location = New System.Drawing.Point(4, 194)
         Me.RadioButton準壁4.Name = "RadioButton準壁4"
-        Me.RadioButton準壁4.AutoSize = True
-        Me.RadioButton準壁4.Size = New System.Drawing.Size(51, 16)
+        Me.RadioButton準壁4.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton準壁4.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton準壁4.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton準壁4.Text = "準壁4"
         Me.RadioButton準壁4.Tag = "36"
         '
         'RadioButton準壁3
         '
-        Me.RadioButton準壁3.Location = New System.Drawing.Point(251, 41)
+        Me.RadioButton準壁3.Location = New System.Drawing.Point(27, 194)
         Me.RadioButton準壁3.Name = "RadioButton準壁3"
-        Me.RadioButton準壁3.AutoSize = True
-        Me.RadioButton準壁3.Size = New System.Drawing.Size(51, 16)
+        Me.RadioButton準壁3.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton準壁3.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton準壁3.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton準壁3.Text = "準壁3"
         Me.RadioButton準壁3.Tag = "37"
         '
         'RadioButton準壁2
         '
-        Me.RadioButton準壁2.Location = New System.Drawing.Point(308, 41)
+        Me.RadioButton準壁2.Location = New System.Drawing.Point(4, 217)
         Me.RadioButton準壁2.Name = "RadioButton準壁2"
-        Me.RadioButton準壁2.AutoSize = True
-        Me.RadioButton準壁2.Size = New System.Drawing.Size(51, 16)
+        Me.RadioButton準壁2.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton準壁2.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton準壁2.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton準壁2.Text = "準壁2"
         Me.RadioButton準壁2.Tag = "38"
         '
         'RadioButton出隅柱
         '
-        Me.RadioButton出隅柱.Location = New System.Drawing.Point(365, 41)
+        Me.RadioButton出隅柱.Location = New System.Drawing.Point(27, 217)
         Me.RadioButton出隅柱.Name = "RadioButton出隅柱"
-        Me.RadioButton出隅柱.AutoSize = True
-        Me.RadioButton出隅柱.Size = New System.Drawing.Size(56, 16)
+        Me.RadioButton出隅柱.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton出隅柱.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton出隅柱.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton出隅柱.Text = "出隅柱"
         Me.RadioButton出隅柱.Tag = "39"
         '
         'RadioButton準壁1
         '
-        Me.RadioButton準壁1.Location = New System.Drawing.Point(427, 41)
+        Me.RadioButton準壁1.Location = New System.Drawing.Point(4, 240)
         Me.RadioButton準壁1.Name = "RadioButton準壁1"
-        Me.RadioButton準壁1.AutoSize = True
-        Me.RadioButton準壁1.Size = New System.Drawing.Size(51, 16)
+        Me.RadioButton準壁1.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton準壁1.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton準壁1.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton準壁1.Text = "準壁1"
         Me.RadioButton準壁1.Tag = "40"
         '
         'RadioButton通し柱
         '
-        Me.RadioButton通し柱.Location = New System.Drawing.Point(484, 41)
+        Me.RadioButton通し柱.Location = New System.Drawing.Point(27, 240)
         Me.RadioButton通し柱.Name = "RadioButton通し柱"
-        Me.RadioButton通し柱.AutoSize = True
-        Me.RadioButton通し柱.Size = New System.Drawing.Size(56, 16)
+        Me.RadioButton通し柱.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton通し柱.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton通し柱.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton通し柱.Text = "通し柱"
         Me.RadioButton通し柱.Tag = "41"
         '
         'RadioButtonＹ方向
         '
-        Me.RadioButtonＹ方向.Location = New System.Drawing.Point(546, 41)
+        Me.RadioButtonＹ方向.Location = New System.Drawing.Point(4, 263)
         Me.RadioButtonＹ方向.Name = "RadioButtonＹ方向"
-        Me.RadioButtonＹ方向.AutoSize = True
-        Me.RadioButtonＹ方向.Size = New System.Drawing.Size(56, 16)
+        Me.RadioButtonＹ方向.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButtonＹ方向.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButtonＹ方向.Size = New System.Drawing.Size(23, 23)
         Me.RadioButtonＹ方向.Text = "Ｙ方向"
         Me.RadioButtonＹ方向.Tag = "42"
         '
         'RadioButtonＸ方向
         '
-        Me.RadioButtonＸ方向.Location = New System.Drawing.Point(608, 41)
+        Me.RadioButtonＸ方向.Location = New System.Drawing.Point(27, 263)
         Me.RadioButtonＸ方向.Name = "RadioButtonＸ方向"
-        Me.RadioButtonＸ方向.AutoSize = True
-        Me.RadioButtonＸ方向.Size = New System.Drawing.Size(56, 16)
+        Me.RadioButtonＸ方向.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButtonＸ方向.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButtonＸ方向.Size = New System.Drawing.Size(23, 23)
         Me.RadioButtonＸ方向.Text = "Ｘ方向"
         Me.RadioButtonＸ方向.Tag = "43"
         '
         'RadioButton梁配置
         '
-        Me.RadioButton梁配置.Location = New System.Drawing.Point(670, 41)
+        Me.RadioButton梁配置.Location = New System.Drawing.Point(4, 286)
         Me.RadioButton梁配置.Name = "RadioButton梁配置"
-        Me.RadioButton梁配置.AutoSize = True
-        Me.RadioButton梁配置.Size = New System.Drawing.Size(56, 16)
+        Me.RadioButton梁配置.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton梁配置.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton梁配置.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton梁配置.Text = "梁配置"
         Me.RadioButton梁配置.Tag = "44"
         '
         'RadioButton単柱
         '
-        Me.RadioButton単柱.Location = New System.Drawing.Point(732, 41)
+        Me.RadioButton単柱.Location = New System.Drawing.Point(27, 286)
         Me.RadioButton単柱.Name = "RadioButton単柱"
-        Me.RadioButton単柱.AutoSize = True
-        Me.RadioButton単柱.Size = New System.Drawing.Size(44, 16)
+        Me.RadioButton単柱.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton単柱.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton単柱.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton単柱.Text = "単柱"
         Me.RadioButton単柱.Tag = "45"
         '
         'RadioButton平行複写
         '
-        Me.RadioButton平行複写.Location = New System.Drawing.Point(6, 63)
+        Me.RadioButton平行複写.Location = New System.Drawing.Point(4, 309)
         Me.RadioButton平行複写.Name = "RadioButton平行複写"
-        Me.RadioButton平行複写.AutoSize = True
-        Me.RadioButton平行複写.Size = New System.Drawing.Size(68, 16)
+        Me.RadioButton平行複写.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton平行複写.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton平行複写.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton平行複写.Text = "平行複写"
         Me.RadioButton平行複写.Tag = "46"
         '
         'RadioButton壁50
         '
-        Me.RadioButton壁50.Location = New System.Drawing.Point(80, 63)
+        Me.RadioButton壁50.Location = New System.Drawing.Point(27, 309)
         Me.RadioButton壁50.Name = "RadioButton壁50"
-        Me.RadioButton壁50.AutoSize = True
-        Me.RadioButton壁50.Size = New System.Drawing.Size(46, 16)
+        Me.RadioButton壁50.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton壁50.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton壁50.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton壁50.Text = "壁50"
         Me.RadioButton壁50.Tag = "47"
         '
         'RadioButton壁45
         '
-        Me.RadioButton壁45.Location = New System.Drawing.Point(132, 63)
+        Me.RadioButton壁45.Location = New System.Drawing.Point(4, 332)
         Me.RadioButton壁45.Name = "RadioButton壁45"
-        Me.RadioButton壁45.AutoSize = True
-        Me.RadioButton壁45.Size = New System.Drawing.Size(46, 16)
+        Me.RadioButton壁45.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton壁45.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton壁45.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton壁45.Text = "壁45"
         Me.RadioButton壁45.Tag = "48"
         '
         'RadioButton壁40
         '
-        Me.RadioButton壁40.Location = New System.Drawing.Point(184, 63)
+        Me.RadioButton壁40.Location = New System.Drawing.Point(27, 332)
         Me.RadioButton壁40.Name = "RadioButton壁40"
-        Me.RadioButton壁40.AutoSize = True
-        Me.RadioButton壁40.Size = New System.Drawing.Size(46, 16)
+        Me.RadioButton壁40.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton壁40.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton壁40.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton壁40.Text = "壁40"
         Me.RadioButton壁40.Tag = "49"
         '
         'RadioButton壁35
         '
-        Me.RadioButton壁35.Location = New System.Drawing.Point(236, 63)
+        Me.RadioButton壁35.Location = New System.Drawing.Point(4, 355)
         Me.RadioButton壁35.Name = "RadioButton壁35"
-        Me.RadioButton壁35.AutoSize = True
-        Me.RadioButton壁35.Size = New System.Drawing.Size(46, 16)
+        Me.RadioButton壁35.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton壁35.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton壁35.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton壁35.Text = "壁35"
         Me.RadioButton壁35.Tag = "50"
         '
         'RadioButton壁30
         '
-        Me.RadioButton壁30.Location = New System.Drawing.Point(288, 63)
+        Me.RadioButton壁30.Location = New System.Drawing.Point(27, 355)
         Me.RadioButton壁30.Name = "RadioButton壁30"
-        Me.RadioButton壁30.AutoSize = True
-        Me.RadioButton壁30.Size = New System.Drawing.Size(46, 16)
+        Me.RadioButton壁30.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton壁30.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton壁30.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton壁30.Text = "壁30"
         Me.RadioButton壁30.Tag = "51"
         '
         'RadioButton壁25
         '
-        Me.RadioButton壁25.Location = New System.Drawing.Point(340, 63)
+        Me.RadioButton壁25.Location = New System.Drawing.Point(4, 378)
         Me.RadioButton壁25.Name = "RadioButton壁25"
-        Me.RadioButton壁25.AutoSize = True
-        Me.RadioButton壁25.Size = New System.Drawing.Size(46, 16)
+        Me.RadioButton壁25.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton壁25.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton壁25.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton壁25.Text = "壁25"
         Me.RadioButton壁25.Tag = "52"
         '
         'RadioButton壁20
         '
-        Me.RadioButton壁20.Location = New System.Drawing.Point(392, 63)
+        Me.RadioButton壁20.Location = New System.Drawing.Point(27, 378)
         Me.RadioButton壁20.Name = "RadioButton壁20"
-        Me.RadioButton壁20.AutoSize = True
-        Me.RadioButton壁20.Size = New System.Drawing.Size(46, 16)
+        Me.RadioButton壁20.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton壁20.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton壁20.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton壁20.Text = "壁20"
         Me.RadioButton壁20.Tag = "53"
         '
         'RadioButton壁15
         '
-        Me.RadioButton壁15.Location = New System.Drawing.Point(444, 63)
+        Me.RadioButton壁15.Location = New System.Drawing.Point(4, 401)
         Me.RadioButton壁15.Name = "RadioButton壁15"
-        Me.RadioButton壁15.AutoSize = True
-        Me.RadioButton壁15.Size = New System.Drawing.Size(46, 16)
+        Me.RadioButton壁15.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton壁15.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton壁15.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton壁15.Text = "壁15"
         Me.RadioButton壁15.Tag = "54"
         '
         'RadioButton壁10
         '
-        Me.RadioButton壁10.Location = New System.Drawing.Point(496, 63)
+        Me.RadioButton壁10.Location = New System.Drawing.Point(27, 401)
         Me.RadioButton壁10.Name = "RadioButton壁10"
-        Me.RadioButton壁10.AutoSize = True
-        Me.RadioButton壁10.Size = New System.Drawing.Size(46, 16)
+        Me.RadioButton壁10.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton壁10.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton壁10.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton壁10.Text = "壁10"
         Me.RadioButton壁10.Tag = "55"
         '
         'RadioButton壁05
         '
-        Me.RadioButton壁05.Location = New System.Drawing.Point(548, 63)
+        Me.RadioButton壁05.Location = New System.Drawing.Point(4, 424)
         Me.RadioButton壁05.Name = "RadioButton壁05"
-        Me.RadioButton壁05.AutoSize = True
-        Me.RadioButton壁05.Size = New System.Drawing.Size(46, 16)
+        Me.RadioButton壁05.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton壁05.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton壁05.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton壁05.Text = "壁05"
         Me.RadioButton壁05.Tag = "56"
         '
         'RadioButton三角床
         '
-        Me.RadioButton三角床.Location = New System.Drawing.Point(600, 63)
+        Me.RadioButton三角床.Location = New System.Drawing.Point(27, 424)
         Me.RadioButton三角床.Name = "RadioButton三角床"
-        Me.RadioButton三角床.AutoSize = True
-        Me.RadioButton三角床.Size = New System.Drawing.Size(56, 16)
+        Me.RadioButton三角床.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton三角床.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton三角床.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton三角床.Text = "三角床"
         Me.RadioButton三角床.Tag = "57"
         '
         'RadioButton複写
         '
-        Me.RadioButton複写.Location = New System.Drawing.Point(662, 63)
+        Me.RadioButton複写.Location = New System.Drawing.Point(4, 447)
         Me.RadioButton複写.Name = "RadioButton複写"
-        Me.RadioButton複写.AutoSize = True
-        Me.RadioButton複写.Size = New System.Drawing.Size(44, 16)
+        Me.RadioButton複写.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton複写.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton複写.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton複写.Text = "複写"
         Me.RadioButton複写.Tag = "58"
         '
         'RadioButton選択
         '
-        Me.RadioButton選択.Location = New System.Drawing.Point(712, 63)
+        Me.RadioButton選択.Location = New System.Drawing.Point(27, 447)
         Me.RadioButton選択.Name = "RadioButton選択"
-        Me.RadioButton選択.AutoSize = True
-        Me.RadioButton選択.Size = New System.Drawing.Size(44, 16)
+        Me.RadioButton選択.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton選択.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton選択.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton選択.Text = "選択"
         Me.RadioButton選択.Tag = "59"
         '
         'RadioButton移動
         '
-        Me.RadioButton移動.Location = New System.Drawing.Point(6, 85)
+        Me.RadioButton移動.Location = New System.Drawing.Point(4, 470)
         Me.RadioButton移動.Name = "RadioButton移動"
-        Me.RadioButton移動.AutoSize = True
-        Me.RadioButton移動.Size = New System.Drawing.Size(44, 16)
+        Me.RadioButton移動.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton移動.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton移動.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton移動.Text = "移動"
         Me.RadioButton移動.Tag = "60"
         '
         'RadioButton四角床
         '
-        Me.RadioButton四角床.Location = New System.Drawing.Point(56, 85)
+        Me.RadioButton四角床.Location = New System.Drawing.Point(27, 470)
         Me.RadioButton四角床.Name = "RadioButton四角床"
-        Me.RadioButton四角床.AutoSize = True
-        Me.RadioButton四角床.Size = New System.Drawing.Size(56, 16)
+        Me.RadioButton四角床.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton四角床.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton四角床.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton四角床.Text = "四角床"
         Me.RadioButton四角床.Tag = "61"
         '
         'RadioButtonエリア削除
         '
-        Me.RadioButtonエリア削除.Location = New System.Drawing.Point(118, 85)
+        Me.RadioButtonエリア削除.Location = New System.Drawing.Point(4, 493)
         Me.RadioButtonエリア削除.Name = "RadioButtonエリア削除"
-        Me.RadioButtonエリア削除.AutoSize = True
-        Me.RadioButtonエリア削除.Size = New System.Drawing.Size(80, 16)
+        Me.RadioButtonエリア削除.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButtonエリア削除.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButtonエリア削除.Size = New System.Drawing.Size(23, 23)
         Me.RadioButtonエリア削除.Text = "エリア削除"
         Me.RadioButtonエリア削除.Tag = "62"
         '
         'RadioButton単線削除
         '
-        Me.RadioButton単線削除.Location = New System.Drawing.Point(204, 85)
+        Me.RadioButton単線削除.Location = New System.Drawing.Point(27, 493)
         Me.RadioButton単線削除.Name = "RadioButton単線削除"
-        Me.RadioButton単線削除.AutoSize = True
-        Me.RadioButton単線削除.Size = New System.Drawing.Size(68, 16)
+        Me.RadioButton単線削除.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton単線削除.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton単線削除.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton単線削除.Text = "単線削除"
         Me.RadioButton単線削除.Tag = "63"
         '
         'RadioButton補助線
         '
-        Me.RadioButton補助線.Location = New System.Drawing.Point(278, 85)
+        Me.RadioButton補助線.Location = New System.Drawing.Point(4, 516)
         Me.RadioButton補助線.Name = "RadioButton補助線"
-        Me.RadioButton補助線.AutoSize = True
-        Me.RadioButton補助線.Size = New System.Drawing.Size(56, 16)
+        Me.RadioButton補助線.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton補助線.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton補助線.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton補助線.Text = "補助線"
         Me.RadioButton補助線.Tag = "64"
         '
         'RadioButton入接金物
         '
-        Me.RadioButton入接金物.Location = New System.Drawing.Point(340, 85)
+        Me.RadioButton入接金物.Location = New System.Drawing.Point(27, 516)
         Me.RadioButton入接金物.Name = "RadioButton入接金物"
-        Me.RadioButton入接金物.AutoSize = True
-        Me.RadioButton入接金物.Size = New System.Drawing.Size(68, 16)
+        Me.RadioButton入接金物.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton入接金物.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton入接金物.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton入接金物.Text = "入接金物"
         Me.RadioButton入接金物.Tag = "65"
         '
         'RadioButton特殊T
         '
-        Me.RadioButton特殊T.Location = New System.Drawing.Point(414, 85)
+        Me.RadioButton特殊T.Location = New System.Drawing.Point(4, 539)
         Me.RadioButton特殊T.Name = "RadioButton特殊T"
-        Me.RadioButton特殊T.AutoSize = True
-        Me.RadioButton特殊T.Size = New System.Drawing.Size(51, 16)
+        Me.RadioButton特殊T.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton特殊T.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton特殊T.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊T.Text = "特殊T"
         Me.RadioButton特殊T.Tag = "66"
         '
         'RadioButton特殊S
         '
-        Me.RadioButton特殊S.Location = New System.Drawing.Point(471, 85)
+        Me.RadioButton特殊S.Location = New System.Drawing.Point(27, 539)
         Me.RadioButton特殊S.Name = "RadioButton特殊S"
-        Me.RadioButton特殊S.AutoSize = True
-        Me.RadioButton特殊S.Size = New System.Drawing.Size(51, 16)
+        Me.RadioButton特殊S.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton特殊S.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton特殊S.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊S.Text = "特殊S"
         Me.RadioButton特殊S.Tag = "67"
         '
         'RadioButton特殊R
         '
-        Me.RadioButton特殊R.Location = New System.Drawing.Point(528, 85)
+        Me.RadioButton特殊R.Location = New System.Drawing.Point(4, 562)
         Me.RadioButton特殊R.Name = "RadioButton特殊R"
-        Me.RadioButton特殊R.AutoSize = True
-        Me.RadioButton特殊R.Size = New System.Drawing.Size(51, 16)
+        Me.RadioButton特殊R.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton特殊R.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton特殊R.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊R.Text = "特殊R"
         Me.RadioButton特殊R.Tag = "68"
         '
         'RadioButton特殊Q
         '
-        Me.RadioButton特殊Q.Location = New System.Drawing.Point(585, 85)
+        Me.RadioButton特殊Q.Location = New System.Drawing.Point(27, 562)
         Me.RadioButton特殊Q.Name = "RadioButton特殊Q"
-        Me.RadioButton特殊Q.AutoSize = True
-        Me.RadioButton特殊Q.Size = New System.Drawing.Size(51, 16)
+        Me.RadioButton特殊Q.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton特殊Q.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton特殊Q.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊Q.Text = "特殊Q"
         Me.RadioButton特殊Q.Tag = "69"
         '
         'RadioButton特殊P
         '
-        Me.RadioButton特殊P.Location = New System.Drawing.Point(642, 85)
+        Me.RadioButton特殊P.Location = New System.Drawing.Point(4, 585)
         Me.RadioButton特殊P.Name = "RadioButton特殊P"
-        Me.RadioButton特殊P.AutoSize = True
-        Me.RadioButton特殊P.Size = New System.Drawing.Size(51, 16)
+        Me.RadioButton特殊P.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton特殊P.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton特殊P.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊P.Text = "特殊P"
         Me.RadioButton特殊P.Tag = "70"
         '
         'RadioButton特殊O
         '
-        Me.RadioButton特殊O.Location = New System.Drawing.Point(699, 85)
+        Me.RadioButton特殊O.Location = New System.Drawing.Point(27, 585)
         Me.RadioButton特殊O.Name = "RadioButton特殊O"
-        Me.RadioButton特殊O.AutoSize = True
-        Me.RadioButton特殊O.Size = New System.Drawing.Size(51, 16)
+        Me.RadioButton特殊O.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton特殊O.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton特殊O.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊O.Text = "特殊O"
         Me.RadioButton特殊O.Tag = "71"
         '
         'RadioButton特殊N
         '
-        Me.RadioButton特殊N.Location = New System.Drawing.Point(6, 107)
+        Me.RadioButton特殊N.Location = New System.Drawing.Point(4, 608)
         Me.RadioButton特殊N.Name = "RadioButton特殊N"
-        Me.RadioButton特殊N.AutoSize = True
-        Me.RadioButton特殊N.Size = New System.Drawing.Size(51, 16)
+        Me.RadioButton特殊N.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton特殊N.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton特殊N.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊N.Text = "特殊N"
         Me.RadioButton特殊N.Tag = "72"
         '
         'RadioButton特殊M
         '
-        Me.RadioButton特殊M.Location = New System.Drawing.Point(63, 107)
+        Me.RadioButton特殊M.Location = New System.Drawing.Point(27, 608)
         Me.RadioButton特殊M.Name = "RadioButton特殊M"
-        Me.RadioButton特殊M.AutoSize = True
-        Me.RadioButton特殊M.Size = New System.Drawing.Size(51, 16)
+        Me.RadioButton特殊M.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton特殊M.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton特殊M.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊M.Text = "特殊M"
         Me.RadioButton特殊M.Tag = "73"
         '
         'RadioButton特殊L
         '
-        Me.RadioButton特殊L.Location = New System.Drawing.Point(120, 107)
+        Me.RadioButton特殊L.Location = New System.Drawing.Point(4, 631)
         Me.RadioButton特殊L.Name = "RadioButton特殊L"
-        Me.RadioButton特殊L.AutoSize = True
-        Me.RadioButton特殊L.Size = New System.Drawing.Size(51, 16)
+        Me.RadioButton特殊L.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton特殊L.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton特殊L.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊L.Text = "特殊L"
         Me.RadioButton特殊L.Tag = "74"
         '
         'RadioButton特殊K
         '
-        Me.RadioButton特殊K.Location = New System.Drawing.Point(177, 107)
+        Me.RadioButton特殊K.Location = New System.Drawing.Point(27, 631)
         Me.RadioButton特殊K.Name = "RadioButton特殊K"
-        Me.RadioButton特殊K.AutoSize = True
-        Me.RadioButton特殊K.Size = New System.Drawing.Size(51, 16)
+        Me.RadioButton特殊K.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton特殊K.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton特殊K.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊K.Text = "特殊K"
         Me.RadioButton特殊K.Tag = "75"
         '
         'RadioButton特殊J
         '
-        Me.RadioButton特殊J.Location = New System.Drawing.Point(234, 107)
+        Me.RadioButton特殊J.Location = New System.Drawing.Point(4, 654)
         Me.RadioButton特殊J.Name = "RadioButton特殊J"
-        Me.RadioButton特殊J.AutoSize = True
-        Me.RadioButton特殊J.Size = New System.Drawing.Size(51, 16)
+        Me.RadioButton特殊J.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton特殊J.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton特殊J.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊J.Text = "特殊J"
         Me.RadioButton特殊J.Tag = "76"
         '
         'RadioButton特殊I
         '
-        Me.RadioButton特殊I.Location = New System.Drawing.Point(291, 107)
+        Me.RadioButton特殊I.Location = New System.Drawing.Point(27, 654)
         Me.RadioButton特殊I.Name = "RadioButton特殊I"
-        Me.RadioButton特殊I.AutoSize = True
-        Me.RadioButton特殊I.Size = New System.Drawing.Size(51, 16)
+        Me.RadioButton特殊I.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton特殊I.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton特殊I.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊I.Text = "特殊I"
         Me.RadioButton特殊I.Tag = "77"
         '
@@ -5550,72 +5620,78 @@ Partial Public Class maincad
         Me.Panel入力状態.Controls.Add(Me.RadioButton端点)
         Me.Panel入力状態.Controls.Add(Me.RadioButtonフリー)
         Me.Panel入力状態.Controls.Add(Me.RadioButtonグリッド)
-        Me.Panel入力状態.Location = New System.Drawing.Point(75, 633)
+        Me.Panel入力状態.Location = New System.Drawing.Point(250, 640)
         Me.Panel入力状態.Name = "Panel入力状態"
-        Me.Panel入力状態.Size = New System.Drawing.Size(399, 22)
-        Me.Panel入力状態.AutoScroll = True
-        Me.Panel入力状態.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Panel入力状態.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.Panel入力状態.Size = New System.Drawing.Size(307, 22)
         '
         'RadioButton線上点
         '
-        Me.RadioButton線上点.Location = New System.Drawing.Point(3, 3)
+        Me.RadioButton線上点.Location = New System.Drawing.Point(1, 1)
         Me.RadioButton線上点.Name = "RadioButton線上点"
-        Me.RadioButton線上点.AutoSize = True
-        Me.RadioButton線上点.Size = New System.Drawing.Size(56, 16)
+        Me.RadioButton線上点.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton線上点.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton線上点.Size = New System.Drawing.Size(46, 20)
         Me.RadioButton線上点.Text = "線上点"
         Me.RadioButton線上点.Tag = "84"
         '
         'RadioButton直角点
         '
-        Me.RadioButton直角点.Location = New System.Drawing.Point(63, 3)
+        Me.RadioButton直角点.Location = New System.Drawing.Point(48, 1)
         Me.RadioButton直角点.Name = "RadioButton直角点"
-        Me.RadioButton直角点.AutoSize = True
-        Me.RadioButton直角点.Size = New System.Drawing.Size(56, 16)
+        Me.RadioButton直角点.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton直角点.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton直角点.Size = New System.Drawing.Size(46, 20)
         Me.RadioButton直角点.Text = "直角点"
         Me.RadioButton直角点.Tag = "83"
         '
         'RadioButton中点
         '
-        Me.RadioButton中点.Location = New System.Drawing.Point(123, 3)
+        Me.RadioButton中点.Location = New System.Drawing.Point(95, 1)
         Me.RadioButton中点.Name = "RadioButton中点"
-        Me.RadioButton中点.AutoSize = True
-        Me.RadioButton中点.Size = New System.Drawing.Size(44, 16)
+        Me.RadioButton中点.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton中点.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton中点.Size = New System.Drawing.Size(34, 20)
         Me.RadioButton中点.Text = "中点"
         Me.RadioButton中点.Tag = "82"
         '
         'RadioButton交点
         '
-        Me.RadioButton交点.Location = New System.Drawing.Point(171, 3)
+        Me.RadioButton交点.Location = New System.Drawing.Point(130, 1)
         Me.RadioButton交点.Name = "RadioButton交点"
-        Me.RadioButton交点.AutoSize = True
-        Me.RadioButton交点.Size = New System.Drawing.Size(44, 16)
+        Me.RadioButton交点.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton交点.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton交点.Size = New System.Drawing.Size(34, 20)
         Me.RadioButton交点.Text = "交点"
         Me.RadioButton交点.Tag = "85"
         '
         'RadioButton端点
         '
-        Me.RadioButton端点.Location = New System.Drawing.Point(219, 3)
+        Me.RadioButton端点.Location = New System.Drawing.Point(165, 1)
         Me.RadioButton端点.Name = "RadioButton端点"
-        Me.RadioButton端点.AutoSize = True
-        Me.RadioButton端点.Size = New System.Drawing.Size(44, 16)
+        Me.RadioButton端点.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton端点.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton端点.Size = New System.Drawing.Size(34, 20)
         Me.RadioButton端点.Text = "端点"
         Me.RadioButton端点.Tag = "86"
         '
         'RadioButtonフリー
         '
-        Me.RadioButtonフリー.Location = New System.Drawing.Point(267, 3)
+        Me.RadioButtonフリー.Location = New System.Drawing.Point(200, 1)
         Me.RadioButtonフリー.Name = "RadioButtonフリー"
-        Me.RadioButtonフリー.AutoSize = True
-        Me.RadioButtonフリー.Size = New System.Drawing.Size(56, 16)
+        Me.RadioButtonフリー.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButtonフリー.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButtonフリー.Size = New System.Drawing.Size(46, 20)
         Me.RadioButtonフリー.Text = "フリー"
         Me.RadioButtonフリー.Tag = "81"
         '
         'RadioButtonグリッド
         '
-        Me.RadioButtonグリッド.Location = New System.Drawing.Point(327, 3)
+        Me.RadioButtonグリッド.Location = New System.Drawing.Point(247, 1)
         Me.RadioButtonグリッド.Name = "RadioButtonグリッド"
-        Me.RadioButtonグリッド.AutoSize = True
-        Me.RadioButtonグリッド.Size = New System.Drawing.Size(68, 16)
+        Me.RadioButtonグリッド.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButtonグリッド.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButtonグリッド.Size = New System.Drawing.Size(58, 20)
         Me.RadioButtonグリッド.Text = "グリッド"
         Me.RadioButtonグリッド.Tag = "80"
         '
@@ -5632,45 +5708,48 @@ Partial Public Class maincad
         Me.Panelグリッド分割.Controls.Add(Me.RadioButton４分割)
         Me.Panelグリッド分割.Controls.Add(Me.RadioButton３分割)
         Me.Panelグリッド分割.Controls.Add(Me.RadioButton２分割)
-        Me.Panelグリッド分割.Location = New System.Drawing.Point(495, 633)
+        Me.Panelグリッド分割.Location = New System.Drawing.Point(561, 640)
         Me.Panelグリッド分割.Name = "Panelグリッド分割"
-        Me.Panelグリッド分割.Size = New System.Drawing.Size(243, 22)
-        Me.Panelグリッド分割.AutoScroll = True
-        Me.Panelグリッド分割.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Panelグリッド分割.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.Panelグリッド分割.Size = New System.Drawing.Size(190, 22)
         '
         'RadioButton６分割
         '
-        Me.RadioButton６分割.Location = New System.Drawing.Point(3, 3)
+        Me.RadioButton６分割.Location = New System.Drawing.Point(1, 1)
         Me.RadioButton６分割.Name = "RadioButton６分割"
-        Me.RadioButton６分割.AutoSize = True
-        Me.RadioButton６分割.Size = New System.Drawing.Size(56, 16)
+        Me.RadioButton６分割.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton６分割.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton６分割.Size = New System.Drawing.Size(46, 20)
         Me.RadioButton６分割.Text = "６分割"
         Me.RadioButton６分割.Tag = "93"
         '
         'RadioButton４分割
         '
-        Me.RadioButton４分割.Location = New System.Drawing.Point(63, 3)
+        Me.RadioButton４分割.Location = New System.Drawing.Point(48, 1)
         Me.RadioButton４分割.Name = "RadioButton４分割"
-        Me.RadioButton４分割.AutoSize = True
-        Me.RadioButton４分割.Size = New System.Drawing.Size(56, 16)
+        Me.RadioButton４分割.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton４分割.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton４分割.Size = New System.Drawing.Size(46, 20)
         Me.RadioButton４分割.Text = "４分割"
         Me.RadioButton４分割.Tag = "92"
         '
         'RadioButton３分割
         '
-        Me.RadioButton３分割.Location = New System.Drawing.Point(123, 3)
+        Me.RadioButton３分割.Location = New System.Drawing.Point(95, 1)
         Me.RadioButton３分割.Name = "RadioButton３分割"
-        Me.RadioButton３分割.AutoSize = True
-        Me.RadioButton３分割.Size = New System.Drawing.Size(56, 16)
+        Me.RadioButton３分割.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton３分割.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton３分割.Size = New System.Drawing.Size(46, 20)
         Me.RadioButton３分割.Text = "３分割"
         Me.RadioButton３分割.Tag = "91"
         '
         'RadioButton２分割
         '
-        Me.RadioButton２分割.Location = New System.Drawing.Point(183, 3)
+        Me.RadioButton２分割.Location = New System.Drawing.Point(142, 1)
         Me.RadioButton２分割.Name = "RadioButton２分割"
-        Me.RadioButton２分割.AutoSize = True
-        Me.RadioButton２分割.Size = New System.Drawing.Size(56, 16)
+        Me.RadioButton２分割.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton２分割.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton２分割.Size = New System.Drawing.Size(46, 20)
         Me.RadioButton２分割.Text = "２分割"
         Me.RadioButton２分割.Tag = "90"
         '
@@ -5679,36 +5758,38 @@ Partial Public Class maincad
         Me.Panel上下階枠.Controls.Add(Me.RadioButton上階)
         Me.Panel上下階枠.Controls.Add(Me.RadioButton当階)
         Me.Panel上下階枠.Controls.Add(Me.RadioButton下階)
-        Me.Panel上下階枠.Location = New System.Drawing.Point(753, 633)
+        Me.Panel上下階枠.Location = New System.Drawing.Point(755, 640)
         Me.Panel上下階枠.Name = "Panel上下階枠"
-        Me.Panel上下階枠.Size = New System.Drawing.Size(147, 22)
-        Me.Panel上下階枠.AutoScroll = True
-        Me.Panel上下階枠.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Panel上下階枠.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.Panel上下階枠.Size = New System.Drawing.Size(107, 22)
         '
         'RadioButton上階
         '
-        Me.RadioButton上階.Location = New System.Drawing.Point(3, 3)
+        Me.RadioButton上階.Location = New System.Drawing.Point(1, 1)
         Me.RadioButton上階.Name = "RadioButton上階"
-        Me.RadioButton上階.AutoSize = True
-        Me.RadioButton上階.Size = New System.Drawing.Size(44, 16)
+        Me.RadioButton上階.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton上階.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton上階.Size = New System.Drawing.Size(34, 20)
         Me.RadioButton上階.Text = "上階"
         Me.RadioButton上階.Tag = "97"
         '
         'RadioButton当階
         '
-        Me.RadioButton当階.Location = New System.Drawing.Point(51, 3)
+        Me.RadioButton当階.Location = New System.Drawing.Point(36, 1)
         Me.RadioButton当階.Name = "RadioButton当階"
-        Me.RadioButton当階.AutoSize = True
-        Me.RadioButton当階.Size = New System.Drawing.Size(44, 16)
+        Me.RadioButton当階.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton当階.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton当階.Size = New System.Drawing.Size(34, 20)
         Me.RadioButton当階.Text = "当階"
         Me.RadioButton当階.Tag = "96"
         '
         'RadioButton下階
         '
-        Me.RadioButton下階.Location = New System.Drawing.Point(99, 3)
+        Me.RadioButton下階.Location = New System.Drawing.Point(71, 1)
         Me.RadioButton下階.Name = "RadioButton下階"
-        Me.RadioButton下階.AutoSize = True
-        Me.RadioButton下階.Size = New System.Drawing.Size(44, 16)
+        Me.RadioButton下階.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton下階.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton下階.Size = New System.Drawing.Size(34, 20)
         Me.RadioButton下階.Text = "下階"
         Me.RadioButton下階.Tag = "95"
         '
@@ -5772,9 +5853,38 @@ Partial Public Class maincad
         '
         'Panel設計概要
         '
+        Me.Panel設計概要.Controls.Add(Me.GroupBox4)
+        Me.Panel設計概要.Controls.Add(Me.GroupBox6)
+        Me.Panel設計概要.Controls.Add(Me.GroupBox5)
+        Me.Panel設計概要.Controls.Add(Me.GroupBox7)
+        Me.Panel設計概要.Controls.Add(Me.GroupBox12)
+        Me.Panel設計概要.Controls.Add(Me.GroupBox11)
+        Me.Panel設計概要.Controls.Add(Me.GroupBox10)
+        Me.Panel設計概要.Controls.Add(Me.GroupBox9)
+        Me.Panel設計概要.Controls.Add(Me.GroupBox8)
+        Me.Panel設計概要.Controls.Add(Me.Panel精算見付面積)
+        Me.Panel設計概要.Controls.Add(Me.Panel簡易見付面積)
+        Me.Panel設計概要.Controls.Add(Me.Text工事場所)
+        Me.Panel設計概要.Controls.Add(Me.Radio精算面積)
+        Me.Panel設計概要.Controls.Add(Me.Radio簡易計算)
+        Me.Panel設計概要.Controls.Add(Me.Text提出年月日)
+        Me.Panel設計概要.Controls.Add(Me.Text工事名称)
+        Me.Panel設計概要.Controls.Add(Me.GroupBox18)
+        Me.Panel設計概要.Controls.Add(Me.GroupBox17)
+        Me.Panel設計概要.Controls.Add(Me.GroupBox16)
+        Me.Panel設計概要.Controls.Add(Me.GroupBox15)
+        Me.Panel設計概要.Controls.Add(Me.GroupBox14)
+        Me.Panel設計概要.Controls.Add(Me.GroupBox13)
+        Me.Panel設計概要.Controls.Add(Me.GroupBox124)
+        Me.Panel設計概要.Controls.Add(Me.GroupBox43)
+        Me.Panel設計概要.Controls.Add(Me.GroupBox39)
+        Me.Panel設計概要.Controls.Add(Me.GroupBox36)
+        Me.Panel設計概要.Controls.Add(Me.GroupBox33)
+        Me.Panel設計概要.Controls.Add(Me.GroupBox46)
+        Me.Panel設計概要.Controls.Add(Me.GroupBox50)
         Me.Panel設計概要.Location = New System.Drawing.Point(3, 3)
         Me.Panel設計概要.Name = "Panel設計概要"
-        Me.Panel設計概要.Size = New System.Drawing.Size(60, 40)
+        Me.Panel設計概要.Size = New System.Drawing.Size(794, 857)
         Me.Panel設計概要.AutoScroll = True
         '
         'TabPage3
@@ -5805,7 +5915,8 @@ Partial Public Class maincad
         '
         'Panel性能表示
         '
-        Me.Panel性能表示.Controls.Add(Me.Panel精算見付面積)
+        Me.Panel性能表示.Controls.Add(Me.GroupBox127)
+        Me.Panel性能表示.Controls.Add(Me.GroupBox128)
         Me.Panel性能表示.Controls.Add(Me.Group耐風等級)
         Me.Panel性能表示.Controls.Add(Me.Group耐風基準風速)
         Me.Panel性能表示.Controls.Add(Me.Group耐風壁量係数)
@@ -5814,70 +5925,49 @@ Partial Public Class maincad
         Me.Panel性能表示.Controls.Add(Me.Group耐震積雪)
         Me.Panel性能表示.Controls.Add(Me.Group耐震最深積雪)
         Me.Panel性能表示.Controls.Add(Me.Group耐震地域係数)
+        Me.Panel性能表示.Controls.Add(Me.Group耐風屋根勾配)
         Me.Panel性能表示.Controls.Add(Me.Group準耐力壁等)
+        Me.Panel性能表示.Controls.Add(Me.GroupBox45)
         Me.Panel性能表示.Controls.Add(Me.GroupBox44)
+        Me.Panel性能表示.Controls.Add(Me.GroupBox42)
+        Me.Panel性能表示.Controls.Add(Me.GroupBox40)
+        Me.Panel性能表示.Controls.Add(Me.GroupBox41)
+        Me.Panel性能表示.Controls.Add(Me.GroupBox37)
+        Me.Panel性能表示.Controls.Add(Me.GroupBox38)
+        Me.Panel性能表示.Controls.Add(Me.GroupBox34)
+        Me.Panel性能表示.Controls.Add(Me.GroupBox35)
         Me.Panel性能表示.Controls.Add(Me.GroupBox48)
         Me.Panel性能表示.Controls.Add(Me.GroupBox47)
-        Me.Panel性能表示.Controls.Add(Me.Group風圧力係数)
+        Me.Panel性能表示.Controls.Add(Me.GroupBox68)
         Me.Panel性能表示.Controls.Add(Me.Group多雪区域)
+        Me.Panel性能表示.Controls.Add(Me.GroupBox93)
+        Me.Panel性能表示.Controls.Add(Me.GroupBox75)
         Me.Panel性能表示.Controls.Add(Me.GroupBox123)
         Me.Panel性能表示.Controls.Add(Me.GroupBox122)
         Me.Panel性能表示.Location = New System.Drawing.Point(3, 3)
         Me.Panel性能表示.Name = "Panel性能表示"
-        Me.Panel性能表示.Size = New System.Drawing.Size(802, 473)
+        Me.Panel性能表示.Size = New System.Drawing.Size(797, 1191)
         Me.Panel性能表示.AutoScroll = True
         '
         'Panel床面積
         '
         Me.Panel床面積.Controls.Add(Me.Group壁率比用壁量係数)
+        Me.Panel床面積.Controls.Add(Me.GroupBox49)
         Me.Panel床面積.Controls.Add(Me.Group壁率比面積)
         Me.Panel床面積.Controls.Add(Me.Group壁率比面積３階)
         Me.Panel床面積.Controls.Add(Me.Group壁率比面積２階)
         Me.Panel床面積.Controls.Add(Me.Group壁率比面積１階)
         Me.Panel床面積.Controls.Add(Me.GroupBox66)
+        Me.Panel床面積.Controls.Add(Me.GroupBox96)
         Me.Panel床面積.Location = New System.Drawing.Point(3, 3)
         Me.Panel床面積.Name = "Panel床面積"
-        Me.Panel床面積.Size = New System.Drawing.Size(803, 414)
+        Me.Panel床面積.Size = New System.Drawing.Size(803, 751)
         Me.Panel床面積.AutoScroll = True
         '
         'Panel特殊壁
         '
-        Me.Panel特殊壁.Controls.Add(Me.GroupBox4)
-        Me.Panel特殊壁.Controls.Add(Me.GroupBox6)
-        Me.Panel特殊壁.Controls.Add(Me.GroupBox5)
-        Me.Panel特殊壁.Controls.Add(Me.GroupBox7)
-        Me.Panel特殊壁.Controls.Add(Me.GroupBox12)
-        Me.Panel特殊壁.Controls.Add(Me.GroupBox11)
-        Me.Panel特殊壁.Controls.Add(Me.GroupBox10)
-        Me.Panel特殊壁.Controls.Add(Me.GroupBox9)
-        Me.Panel特殊壁.Controls.Add(Me.GroupBox8)
-        Me.Panel特殊壁.Controls.Add(Me.GroupBox22)
-        Me.Panel特殊壁.Controls.Add(Me.GroupBox21)
-        Me.Panel特殊壁.Controls.Add(Me.GroupBox18)
-        Me.Panel特殊壁.Controls.Add(Me.GroupBox17)
-        Me.Panel特殊壁.Controls.Add(Me.GroupBox16)
-        Me.Panel特殊壁.Controls.Add(Me.GroupBox15)
-        Me.Panel特殊壁.Controls.Add(Me.GroupBox14)
-        Me.Panel特殊壁.Controls.Add(Me.GroupBox124)
-        Me.Panel特殊壁.Controls.Add(Me.GroupBox127)
-        Me.Panel特殊壁.Controls.Add(Me.GroupBox43)
-        Me.Panel特殊壁.Controls.Add(Me.GroupBox42)
-        Me.Panel特殊壁.Controls.Add(Me.GroupBox39)
-        Me.Panel特殊壁.Controls.Add(Me.GroupBox40)
-        Me.Panel特殊壁.Controls.Add(Me.GroupBox41)
-        Me.Panel特殊壁.Controls.Add(Me.GroupBox36)
-        Me.Panel特殊壁.Controls.Add(Me.GroupBox37)
-        Me.Panel特殊壁.Controls.Add(Me.GroupBox38)
-        Me.Panel特殊壁.Controls.Add(Me.GroupBox33)
-        Me.Panel特殊壁.Controls.Add(Me.GroupBox34)
-        Me.Panel特殊壁.Controls.Add(Me.GroupBox35)
-        Me.Panel特殊壁.Controls.Add(Me.GroupBox46)
-        Me.Panel特殊壁.Controls.Add(Me.GroupBox50)
         Me.Panel特殊壁.Controls.Add(Me.Picture特殊壁)
-        Me.Panel特殊壁.Controls.Add(Me.GroupBox52)
         Me.Panel特殊壁.Controls.Add(Me.Group原点)
-        Me.Panel特殊壁.Controls.Add(Me.GroupBox54)
-        Me.Panel特殊壁.Controls.Add(Me.GroupBox55)
         Me.Panel特殊壁.Controls.Add(Me.Group特壁倍率)
         Me.Panel特殊壁.Controls.Add(Me.Group特筋かい)
         Me.Panel特殊壁.Controls.Add(Me.Group壁種類)
@@ -5886,7 +5976,7 @@ Partial Public Class maincad
         Me.Panel特殊壁.Controls.Add(Me.GroupBox111)
         Me.Panel特殊壁.Location = New System.Drawing.Point(3, 3)
         Me.Panel特殊壁.Name = "Panel特殊壁"
-        Me.Panel特殊壁.Size = New System.Drawing.Size(797, 1182)
+        Me.Panel特殊壁.Size = New System.Drawing.Size(797, 434)
         Me.Panel特殊壁.AutoScroll = True
         '
         'GroupBox4
@@ -5961,7 +6051,6 @@ Partial Public Class maincad
         Me.GroupBox8.Controls.Add(Me.Label31)
         Me.GroupBox8.Controls.Add(Me.Label30)
         Me.GroupBox8.Controls.Add(Me.Label29)
-        Me.GroupBox8.Controls.Add(Me.ShapeContainer6)
         Me.GroupBox8.Controls.Add(Me.ShapeContainer6)
         Me.GroupBox8.Location = New System.Drawing.Point(3, 49)
         Me.GroupBox8.Name = "GroupBox8"
@@ -6425,7 +6514,7 @@ Partial Public Class maincad
         Me.GroupBox19.Controls.Add(Me.Label簡易１階Ｘ面積)
         Me.GroupBox19.Controls.Add(Me.Label簡易２階Ｘ面積)
         Me.GroupBox19.Controls.Add(Me.Label簡易３階Ｘ面積)
-        Me.GroupBox19.Location = New System.Drawing.Point(325, 3)
+        Me.GroupBox19.Location = New System.Drawing.Point(3, 66)
         Me.GroupBox19.Name = "GroupBox19"
         Me.GroupBox19.Size = New System.Drawing.Size(316, 57)
         Me.GroupBox19.Text = "GroupBox19"
@@ -6480,16 +6569,18 @@ Partial Public Class maincad
         '
         'Panel精算見付面積
         '
-        Me.Panel精算見付面積.Location = New System.Drawing.Point(3, 3)
+        Me.Panel精算見付面積.Controls.Add(Me.GroupBox22)
+        Me.Panel精算見付面積.Controls.Add(Me.GroupBox21)
+        Me.Panel精算見付面積.Location = New System.Drawing.Point(351, 49)
         Me.Panel精算見付面積.Name = "Panel精算見付面積"
-        Me.Panel精算見付面積.Size = New System.Drawing.Size(60, 40)
+        Me.Panel精算見付面積.Size = New System.Drawing.Size(401, 171)
         '
         'GroupBox22
         '
         Me.GroupBox22.Controls.Add(Me.Label筋かい面Ｙ３)
         Me.GroupBox22.Controls.Add(Me.Label筋かい面Ｙ２)
         Me.GroupBox22.Controls.Add(Me.Label筋かい面Ｙ１)
-        Me.GroupBox22.Location = New System.Drawing.Point(351, 49)
+        Me.GroupBox22.Location = New System.Drawing.Point(3, 3)
         Me.GroupBox22.Name = "GroupBox22"
         Me.GroupBox22.Size = New System.Drawing.Size(258, 39)
         Me.GroupBox22.Text = "GroupBox22"
@@ -6538,7 +6629,7 @@ Partial Public Class maincad
         Me.GroupBox21.Controls.Add(Me.Radio３種地盤)
         Me.GroupBox21.Controls.Add(Me.Radio２種地盤)
         Me.GroupBox21.Controls.Add(Me.Radio１種地盤)
-        Me.GroupBox21.Location = New System.Drawing.Point(3, 144)
+        Me.GroupBox21.Location = New System.Drawing.Point(3, 48)
         Me.GroupBox21.Name = "GroupBox21"
         Me.GroupBox21.Size = New System.Drawing.Size(389, 115)
         Me.GroupBox21.Text = "GroupBox21"
@@ -6680,24 +6771,21 @@ Partial Public Class maincad
         '
         'Panel簡易見付面積
         '
-        Me.Panel簡易見付面積.Controls.Add(Me.Text工事場所)
-        Me.Panel簡易見付面積.Controls.Add(Me.Radio精算面積)
-        Me.Panel簡易見付面積.Controls.Add(Me.Radio簡易計算)
-        Me.Panel簡易見付面積.Controls.Add(Me.Text提出年月日)
-        Me.Panel簡易見付面積.Controls.Add(Me.Text工事名称)
-        Me.Panel簡易見付面積.Location = New System.Drawing.Point(3, 66)
+        Me.Panel簡易見付面積.Controls.Add(Me.GroupBox20)
+        Me.Panel簡易見付面積.Controls.Add(Me.GroupBox19)
+        Me.Panel簡易見付面積.Location = New System.Drawing.Point(3, 226)
         Me.Panel簡易見付面積.Name = "Panel簡易見付面積"
-        Me.Panel簡易見付面積.Size = New System.Drawing.Size(352, 30)
+        Me.Panel簡易見付面積.Size = New System.Drawing.Size(328, 131)
         '
         'Text工事場所
         '
-        Me.Text工事場所.Location = New System.Drawing.Point(3, 3)
+        Me.Text工事場所.Location = New System.Drawing.Point(337, 226)
         Me.Text工事場所.Name = "Text工事場所"
         Me.Text工事場所.Size = New System.Drawing.Size(60, 19)
         '
         'Radio精算面積
         '
-        Me.Radio精算面積.Location = New System.Drawing.Point(69, 3)
+        Me.Radio精算面積.Location = New System.Drawing.Point(403, 226)
         Me.Radio精算面積.Name = "Radio精算面積"
         Me.Radio精算面積.AutoSize = True
         Me.Radio精算面積.Size = New System.Drawing.Size(68, 16)
@@ -6705,7 +6793,7 @@ Partial Public Class maincad
         '
         'Radio簡易計算
         '
-        Me.Radio簡易計算.Location = New System.Drawing.Point(143, 3)
+        Me.Radio簡易計算.Location = New System.Drawing.Point(477, 226)
         Me.Radio簡易計算.Name = "Radio簡易計算"
         Me.Radio簡易計算.AutoSize = True
         Me.Radio簡易計算.Size = New System.Drawing.Size(68, 16)
@@ -6713,47 +6801,47 @@ Partial Public Class maincad
         '
         'Text提出年月日
         '
-        Me.Text提出年月日.Location = New System.Drawing.Point(217, 3)
+        Me.Text提出年月日.Location = New System.Drawing.Point(551, 226)
         Me.Text提出年月日.Name = "Text提出年月日"
         Me.Text提出年月日.Size = New System.Drawing.Size(60, 19)
         '
         'Text工事名称
         '
-        Me.Text工事名称.Location = New System.Drawing.Point(283, 3)
+        Me.Text工事名称.Location = New System.Drawing.Point(617, 226)
         Me.Text工事名称.Name = "Text工事名称"
         Me.Text工事名称.Size = New System.Drawing.Size(60, 19)
         '
         'GroupBox18
         '
-        Me.GroupBox18.Location = New System.Drawing.Point(398, 144)
+        Me.GroupBox18.Location = New System.Drawing.Point(683, 226)
         Me.GroupBox18.Name = "GroupBox18"
         Me.GroupBox18.Size = New System.Drawing.Size(60, 40)
         Me.GroupBox18.Text = "GroupBox18"
         '
         'GroupBox17
         '
-        Me.GroupBox17.Location = New System.Drawing.Point(464, 144)
+        Me.GroupBox17.Location = New System.Drawing.Point(3, 363)
         Me.GroupBox17.Name = "GroupBox17"
         Me.GroupBox17.Size = New System.Drawing.Size(60, 40)
         Me.GroupBox17.Text = "GroupBox17"
         '
         'GroupBox16
         '
-        Me.GroupBox16.Location = New System.Drawing.Point(530, 144)
+        Me.GroupBox16.Location = New System.Drawing.Point(69, 363)
         Me.GroupBox16.Name = "GroupBox16"
         Me.GroupBox16.Size = New System.Drawing.Size(60, 40)
         Me.GroupBox16.Text = "GroupBox16"
         '
         'GroupBox15
         '
-        Me.GroupBox15.Location = New System.Drawing.Point(596, 144)
+        Me.GroupBox15.Location = New System.Drawing.Point(135, 363)
         Me.GroupBox15.Name = "GroupBox15"
         Me.GroupBox15.Size = New System.Drawing.Size(60, 40)
         Me.GroupBox15.Text = "GroupBox15"
         '
         'GroupBox14
         '
-        Me.GroupBox14.Location = New System.Drawing.Point(662, 144)
+        Me.GroupBox14.Location = New System.Drawing.Point(201, 363)
         Me.GroupBox14.Name = "GroupBox14"
         Me.GroupBox14.Size = New System.Drawing.Size(60, 40)
         Me.GroupBox14.Text = "GroupBox14"
@@ -6780,7 +6868,6 @@ Partial Public Class maincad
         Me.GroupBox13.Controls.Add(Me.Check小屋裏利用)
         Me.GroupBox13.Controls.Add(Me.Text単位グリッド)
         Me.GroupBox13.Controls.Add(Me.Label13)
-        Me.GroupBox13.Controls.Add(Me.ShapeContainer1)
         Me.GroupBox13.Controls.Add(Me.Label201)
         Me.GroupBox13.Controls.Add(Me.Label301)
         Me.GroupBox13.Controls.Add(Me.Label202)
@@ -6811,7 +6898,7 @@ Partial Public Class maincad
         Me.GroupBox13.Controls.Add(Me.Panel組Radio偏心１５)
         Me.GroupBox13.Controls.Add(Me.Panel組Radio枠組壁工法)
         Me.GroupBox13.Controls.Add(Me.ShapeContainer1)
-        Me.GroupBox13.Location = New System.Drawing.Point(3, 102)
+        Me.GroupBox13.Location = New System.Drawing.Point(3, 409)
         Me.GroupBox13.Name = "GroupBox13"
         Me.GroupBox13.Size = New System.Drawing.Size(782, 260)
         Me.GroupBox13.Text = "GroupBox13"
@@ -7328,7 +7415,7 @@ Partial Public Class maincad
         'GroupBox124
         '
         Me.GroupBox124.Controls.Add(Me.ButtonＮ値補正)
-        Me.GroupBox124.Location = New System.Drawing.Point(3, 265)
+        Me.GroupBox124.Location = New System.Drawing.Point(3, 675)
         Me.GroupBox124.Name = "GroupBox124"
         Me.GroupBox124.Size = New System.Drawing.Size(93, 50)
         Me.GroupBox124.Text = "GroupBox124"
@@ -7343,7 +7430,7 @@ Partial Public Class maincad
         'GroupBox127
         '
         Me.GroupBox127.Controls.Add(Me.TextＮ補平家)
-        Me.GroupBox127.Location = New System.Drawing.Point(102, 265)
+        Me.GroupBox127.Location = New System.Drawing.Point(3, 3)
         Me.GroupBox127.Name = "GroupBox127"
         Me.GroupBox127.Size = New System.Drawing.Size(78, 46)
         Me.GroupBox127.Text = "GroupBox127"
@@ -7380,7 +7467,7 @@ Partial Public Class maincad
         Me.GroupBox128.Controls.Add(Me.Label必要壁量係数2層元)
         Me.GroupBox128.Controls.Add(Me.Label必要壁量係数性能R層元)
         Me.GroupBox128.Controls.Add(Me.Label必要壁量係数R層元)
-        Me.GroupBox128.Location = New System.Drawing.Point(3, 3)
+        Me.GroupBox128.Location = New System.Drawing.Point(87, 3)
         Me.GroupBox128.Name = "GroupBox128"
         Me.GroupBox128.Size = New System.Drawing.Size(379, 176)
         Me.GroupBox128.Text = "GroupBox128"
@@ -7610,7 +7697,6 @@ Partial Public Class maincad
         Me.Group壁率比用壁量係数.Controls.Add(Me.Label930)
         Me.Group壁率比用壁量係数.Controls.Add(Me.Text筋かい面Ｘ２)
         Me.Group壁率比用壁量係数.Controls.Add(Me.Text筋かい面Ｘ３)
-        Me.Group壁率比用壁量係数.Controls.Add(Me.ShapeContainer2)
         Me.Group壁率比用壁量係数.Controls.Add(Me.ShapeContainer2)
         Me.Group壁率比用壁量係数.Location = New System.Drawing.Point(3, 3)
         Me.Group壁率比用壁量係数.Name = "Group壁率比用壁量係数"
@@ -7975,7 +8061,7 @@ Partial Public Class maincad
         '
         Me.Group耐風等級.Controls.Add(Me.Radio耐風等級２)
         Me.Group耐風等級.Controls.Add(Me.Radio耐風等級１)
-        Me.Group耐風等級.Location = New System.Drawing.Point(69, 3)
+        Me.Group耐風等級.Location = New System.Drawing.Point(472, 3)
         Me.Group耐風等級.Name = "Group耐風等級"
         Me.Group耐風等級.Size = New System.Drawing.Size(184, 43)
         Me.Group耐風等級.Text = "耐風等級"
@@ -7998,14 +8084,14 @@ Partial Public Class maincad
         '
         'Group耐風基準風速
         '
-        Me.Group耐風基準風速.Location = New System.Drawing.Point(259, 3)
+        Me.Group耐風基準風速.Location = New System.Drawing.Point(662, 3)
         Me.Group耐風基準風速.Name = "Group耐風基準風速"
         Me.Group耐風基準風速.Size = New System.Drawing.Size(60, 40)
         Me.Group耐風基準風速.Text = "耐風基準風速"
         '
         'Group耐風壁量係数
         '
-        Me.Group耐風壁量係数.Location = New System.Drawing.Point(325, 3)
+        Me.Group耐風壁量係数.Location = New System.Drawing.Point(728, 3)
         Me.Group耐風壁量係数.Name = "Group耐風壁量係数"
         Me.Group耐風壁量係数.Size = New System.Drawing.Size(60, 40)
         Me.Group耐風壁量係数.Text = "耐風壁量係数"
@@ -8015,7 +8101,7 @@ Partial Public Class maincad
         Me.Group耐震等級.Controls.Add(Me.Radio耐震等級３)
         Me.Group耐震等級.Controls.Add(Me.Radio耐震等級２)
         Me.Group耐震等級.Controls.Add(Me.Radio耐震等級１)
-        Me.Group耐震等級.Location = New System.Drawing.Point(391, 3)
+        Me.Group耐震等級.Location = New System.Drawing.Point(3, 185)
         Me.Group耐震等級.Name = "Group耐震等級"
         Me.Group耐震等級.Size = New System.Drawing.Size(270, 43)
         Me.Group耐震等級.Text = "耐震等級"
@@ -8046,21 +8132,21 @@ Partial Public Class maincad
         '
         'Group耐震壁量係数
         '
-        Me.Group耐震壁量係数.Location = New System.Drawing.Point(667, 3)
+        Me.Group耐震壁量係数.Location = New System.Drawing.Point(279, 185)
         Me.Group耐震壁量係数.Name = "Group耐震壁量係数"
         Me.Group耐震壁量係数.Size = New System.Drawing.Size(60, 40)
         Me.Group耐震壁量係数.Text = "耐震壁量係数"
         '
         'Group耐震積雪
         '
-        Me.Group耐震積雪.Location = New System.Drawing.Point(733, 3)
+        Me.Group耐震積雪.Location = New System.Drawing.Point(345, 185)
         Me.Group耐震積雪.Name = "Group耐震積雪"
         Me.Group耐震積雪.Size = New System.Drawing.Size(60, 40)
         Me.Group耐震積雪.Text = "耐震積雪"
         '
         'Group耐震最深積雪
         '
-        Me.Group耐震最深積雪.Location = New System.Drawing.Point(3, 52)
+        Me.Group耐震最深積雪.Location = New System.Drawing.Point(411, 185)
         Me.Group耐震最深積雪.Name = "Group耐震最深積雪"
         Me.Group耐震最深積雪.Size = New System.Drawing.Size(60, 40)
         Me.Group耐震最深積雪.Text = "耐震最深積雪"
@@ -8082,7 +8168,7 @@ Partial Public Class maincad
         Me.Group耐震地域係数.Controls.Add(Me.Check性能耐震地盤種別)
         Me.Group耐震地域係数.Controls.Add(Me.Panel組Radio積雪多雪)
         Me.Group耐震地域係数.Controls.Add(Me.Panel組Radio積雪20)
-        Me.Group耐震地域係数.Location = New System.Drawing.Point(69, 52)
+        Me.Group耐震地域係数.Location = New System.Drawing.Point(3, 234)
         Me.Group耐震地域係数.Name = "Group耐震地域係数"
         Me.Group耐震地域係数.Size = New System.Drawing.Size(388, 149)
         Me.Group耐震地域係数.Text = "耐震地域係数"
@@ -8245,7 +8331,7 @@ Partial Public Class maincad
         Me.Group耐風屋根勾配.Controls.Add(Me.Radio耐風基準32)
         Me.Group耐風屋根勾配.Controls.Add(Me.Radio耐風基準30)
         Me.Group耐風屋根勾配.Controls.Add(Me.Label耐風壁量係数)
-        Me.Group耐風屋根勾配.Location = New System.Drawing.Point(3, 3)
+        Me.Group耐風屋根勾配.Location = New System.Drawing.Point(397, 234)
         Me.Group耐風屋根勾配.Name = "Group耐風屋根勾配"
         Me.Group耐風屋根勾配.Size = New System.Drawing.Size(364, 90)
         Me.Group耐風屋根勾配.Text = "耐風屋根勾配"
@@ -8346,14 +8432,14 @@ Partial Public Class maincad
         '
         'Group準耐力壁等
         '
-        Me.Group準耐力壁等.Location = New System.Drawing.Point(463, 52)
+        Me.Group準耐力壁等.Location = New System.Drawing.Point(3, 389)
         Me.Group準耐力壁等.Name = "Group準耐力壁等"
         Me.Group準耐力壁等.Size = New System.Drawing.Size(60, 40)
         Me.Group準耐力壁等.Text = "準耐力壁等"
         '
         'GroupBox43
         '
-        Me.GroupBox43.Location = New System.Drawing.Point(186, 265)
+        Me.GroupBox43.Location = New System.Drawing.Point(102, 675)
         Me.GroupBox43.Name = "GroupBox43"
         Me.GroupBox43.Size = New System.Drawing.Size(60, 40)
         Me.GroupBox43.Text = "GroupBox43"
@@ -8416,7 +8502,7 @@ Partial Public Class maincad
         Me.GroupBox45.Controls.Add(Me.Label958)
         Me.GroupBox45.Controls.Add(Me.Label積雪荷重説明)
         Me.GroupBox45.Controls.Add(Me.Text準３倍率)
-        Me.GroupBox45.Location = New System.Drawing.Point(3, 368)
+        Me.GroupBox45.Location = New System.Drawing.Point(3, 435)
         Me.GroupBox45.Name = "GroupBox45"
         Me.GroupBox45.Size = New System.Drawing.Size(774, 187)
         Me.GroupBox45.Text = "GroupBox45"
@@ -8846,7 +8932,7 @@ Partial Public Class maincad
         Me.GroupBox44.Controls.Add(Me.Label55)
         Me.GroupBox44.Controls.Add(Me.Label56)
         Me.GroupBox44.Controls.Add(Me.Text準１材質)
-        Me.GroupBox44.Location = New System.Drawing.Point(3, 207)
+        Me.GroupBox44.Location = New System.Drawing.Point(3, 628)
         Me.GroupBox44.Name = "GroupBox44"
         Me.GroupBox44.Size = New System.Drawing.Size(380, 71)
         Me.GroupBox44.Text = "GroupBox44"
@@ -8911,7 +8997,7 @@ Partial Public Class maincad
         Me.GroupBox42.Controls.Add(Me.Label52)
         Me.GroupBox42.Controls.Add(Me.Text腰窓大)
         Me.GroupBox42.Controls.Add(Me.Text掃出高)
-        Me.GroupBox42.Location = New System.Drawing.Point(252, 265)
+        Me.GroupBox42.Location = New System.Drawing.Point(389, 628)
         Me.GroupBox42.Name = "GroupBox42"
         Me.GroupBox42.Size = New System.Drawing.Size(380, 71)
         Me.GroupBox42.Text = "GroupBox42"
@@ -8974,7 +9060,7 @@ Partial Public Class maincad
         '
         'GroupBox39
         '
-        Me.GroupBox39.Location = New System.Drawing.Point(638, 265)
+        Me.GroupBox39.Location = New System.Drawing.Point(168, 675)
         Me.GroupBox39.Name = "GroupBox39"
         Me.GroupBox39.Size = New System.Drawing.Size(60, 40)
         Me.GroupBox39.Text = "GroupBox39"
@@ -8982,7 +9068,7 @@ Partial Public Class maincad
         'GroupBox40
         '
         Me.GroupBox40.Controls.Add(Me.Text天井平家)
-        Me.GroupBox40.Location = New System.Drawing.Point(704, 265)
+        Me.GroupBox40.Location = New System.Drawing.Point(3, 705)
         Me.GroupBox40.Name = "GroupBox40"
         Me.GroupBox40.Size = New System.Drawing.Size(78, 46)
         Me.GroupBox40.Text = "GroupBox40"
@@ -8999,7 +9085,7 @@ Partial Public Class maincad
         Me.GroupBox41.Controls.Add(Me.Label50)
         Me.GroupBox41.Controls.Add(Me.Text天井２階)
         Me.GroupBox41.Controls.Add(Me.Text天井１階)
-        Me.GroupBox41.Location = New System.Drawing.Point(3, 342)
+        Me.GroupBox41.Location = New System.Drawing.Point(87, 705)
         Me.GroupBox41.Name = "GroupBox41"
         Me.GroupBox41.Size = New System.Drawing.Size(262, 46)
         Me.GroupBox41.Text = "GroupBox41"
@@ -9034,7 +9120,7 @@ Partial Public Class maincad
         '
         'GroupBox36
         '
-        Me.GroupBox36.Location = New System.Drawing.Point(271, 342)
+        Me.GroupBox36.Location = New System.Drawing.Point(234, 675)
         Me.GroupBox36.Name = "GroupBox36"
         Me.GroupBox36.Size = New System.Drawing.Size(60, 40)
         Me.GroupBox36.Text = "GroupBox36"
@@ -9042,7 +9128,7 @@ Partial Public Class maincad
         'GroupBox37
         '
         Me.GroupBox37.Controls.Add(Me.Text横架平家)
-        Me.GroupBox37.Location = New System.Drawing.Point(337, 342)
+        Me.GroupBox37.Location = New System.Drawing.Point(355, 705)
         Me.GroupBox37.Name = "GroupBox37"
         Me.GroupBox37.Size = New System.Drawing.Size(78, 46)
         Me.GroupBox37.Text = "GroupBox37"
@@ -9059,7 +9145,7 @@ Partial Public Class maincad
         Me.GroupBox38.Controls.Add(Me.Label48)
         Me.GroupBox38.Controls.Add(Me.Text横架２階)
         Me.GroupBox38.Controls.Add(Me.Text横架１階)
-        Me.GroupBox38.Location = New System.Drawing.Point(421, 342)
+        Me.GroupBox38.Location = New System.Drawing.Point(439, 705)
         Me.GroupBox38.Name = "GroupBox38"
         Me.GroupBox38.Size = New System.Drawing.Size(262, 46)
         Me.GroupBox38.Text = "GroupBox38"
@@ -9094,7 +9180,7 @@ Partial Public Class maincad
         '
         'GroupBox33
         '
-        Me.GroupBox33.Location = New System.Drawing.Point(689, 342)
+        Me.GroupBox33.Location = New System.Drawing.Point(300, 675)
         Me.GroupBox33.Name = "GroupBox33"
         Me.GroupBox33.Size = New System.Drawing.Size(60, 40)
         Me.GroupBox33.Text = "GroupBox33"
@@ -9102,7 +9188,7 @@ Partial Public Class maincad
         'GroupBox34
         '
         Me.GroupBox34.Controls.Add(Me.Text階高平家)
-        Me.GroupBox34.Location = New System.Drawing.Point(3, 394)
+        Me.GroupBox34.Location = New System.Drawing.Point(707, 705)
         Me.GroupBox34.Name = "GroupBox34"
         Me.GroupBox34.Size = New System.Drawing.Size(78, 46)
         Me.GroupBox34.Text = "GroupBox34"
@@ -9121,7 +9207,7 @@ Partial Public Class maincad
         Me.GroupBox35.Controls.Add(Me.Text階高１階)
         Me.GroupBox35.Controls.Add(Me.Check2008床倍率)
         Me.GroupBox35.Controls.Add(Me.Button準耐壁環境)
-        Me.GroupBox35.Location = New System.Drawing.Point(87, 394)
+        Me.GroupBox35.Location = New System.Drawing.Point(3, 757)
         Me.GroupBox35.Name = "GroupBox35"
         Me.GroupBox35.Size = New System.Drawing.Size(352, 75)
         Me.GroupBox35.Text = "GroupBox35"
@@ -9173,7 +9259,7 @@ Partial Public Class maincad
         '
         Me.GroupBox46.Controls.Add(Me.Label65)
         Me.GroupBox46.Controls.Add(Me.Label64)
-        Me.GroupBox46.Location = New System.Drawing.Point(445, 394)
+        Me.GroupBox46.Location = New System.Drawing.Point(366, 675)
         Me.GroupBox46.Name = "GroupBox46"
         Me.GroupBox46.Size = New System.Drawing.Size(130, 39)
         Me.GroupBox46.Text = "GroupBox46"
@@ -9199,7 +9285,7 @@ Partial Public Class maincad
         Me.GroupBox48.Controls.Add(Me.Radio準６５)
         Me.GroupBox48.Controls.Add(Me.Radio準６４)
         Me.GroupBox48.Controls.Add(Me.Radio準６３)
-        Me.GroupBox48.Location = New System.Drawing.Point(389, 207)
+        Me.GroupBox48.Location = New System.Drawing.Point(361, 757)
         Me.GroupBox48.Name = "GroupBox48"
         Me.GroupBox48.Size = New System.Drawing.Size(198, 43)
         Me.GroupBox48.Text = "GroupBox48"
@@ -9232,7 +9318,7 @@ Partial Public Class maincad
         '
         Me.GroupBox47.Controls.Add(Me.Radio準６２)
         Me.GroupBox47.Controls.Add(Me.Radio準６１)
-        Me.GroupBox47.Location = New System.Drawing.Point(593, 207)
+        Me.GroupBox47.Location = New System.Drawing.Point(565, 757)
         Me.GroupBox47.Name = "GroupBox47"
         Me.GroupBox47.Size = New System.Drawing.Size(136, 43)
         Me.GroupBox47.Text = "GroupBox47"
@@ -9370,7 +9456,7 @@ Partial Public Class maincad
         Me.GroupBox49.Controls.Add(Me.Button特殊仕倍Ｄ)
         Me.GroupBox49.Controls.Add(Me.Button特殊仕倍Ｃ)
         Me.GroupBox49.Controls.Add(Me.Button特殊仕倍Ｂ)
-        Me.GroupBox49.Location = New System.Drawing.Point(3, 99)
+        Me.GroupBox49.Location = New System.Drawing.Point(3, 127)
         Me.GroupBox49.Name = "GroupBox49"
         Me.GroupBox49.Size = New System.Drawing.Size(782, 331)
         Me.GroupBox49.Text = "GroupBox49"
@@ -10301,7 +10387,7 @@ Partial Public Class maincad
         Me.GroupBox50.Controls.Add(Me.Text設計住所２)
         Me.GroupBox50.Controls.Add(Me.Text設計郵便)
         Me.GroupBox50.Controls.Add(Me.Text設計住所１)
-        Me.GroupBox50.Location = New System.Drawing.Point(3, 475)
+        Me.GroupBox50.Location = New System.Drawing.Point(3, 731)
         Me.GroupBox50.Name = "GroupBox50"
         Me.GroupBox50.Size = New System.Drawing.Size(358, 118)
         Me.GroupBox50.Text = "GroupBox50"
@@ -10441,7 +10527,7 @@ Partial Public Class maincad
         '
         'Picture特殊壁
         '
-        Me.Picture特殊壁.Location = New System.Drawing.Point(367, 475)
+        Me.Picture特殊壁.Location = New System.Drawing.Point(3, 3)
         Me.Picture特殊壁.Name = "Picture特殊壁"
         Me.Picture特殊壁.Size = New System.Drawing.Size(800, 600)
         '
@@ -10454,11 +10540,15 @@ Partial Public Class maincad
         '
         'Panel壁仕様複写
         '
-        Me.Panel壁仕様複写.Location = New System.Drawing.Point(412, 70)
+        Me.Panel壁仕様複写.Controls.Add(Me.GroupBox52)
+        Me.Panel壁仕様複写.Controls.Add(Me.Button壁番号複写)
+        Me.Panel壁仕様複写.Controls.Add(Me.Button壁番号戻る)
+        Me.Panel壁仕様複写.Location = New System.Drawing.Point(186, 70)
         Me.Panel壁仕様複写.Name = "Panel壁仕様複写"
-        Me.Panel壁仕様複写.Size = New System.Drawing.Size(60, 40)
+        Me.Panel壁仕様複写.Size = New System.Drawing.Size(512, 142)
         Me.Panel壁仕様複写.AutoScroll = True
         Me.Panel壁仕様複写.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Panel壁仕様複写.Visible = False
         Me.Panel壁仕様複写.Tag = "2"
         '
         'GroupBox52
@@ -10483,7 +10573,7 @@ Partial Public Class maincad
         Me.GroupBox52.Controls.Add(Me.Radio仕様特壁C)
         Me.GroupBox52.Controls.Add(Me.Radio仕様特壁B)
         Me.GroupBox52.Controls.Add(Me.Radio仕様特壁A)
-        Me.GroupBox52.Location = New System.Drawing.Point(3, 599)
+        Me.GroupBox52.Location = New System.Drawing.Point(3, 3)
         Me.GroupBox52.Name = "GroupBox52"
         Me.GroupBox52.Size = New System.Drawing.Size(336, 131)
         Me.GroupBox52.Text = "GroupBox52"
@@ -10654,7 +10744,7 @@ Partial Public Class maincad
         Me.Group原点.Controls.Add(Me.Radio原点左下)
         Me.Group原点.Controls.Add(Me.Radio原点右上)
         Me.Group原点.Controls.Add(Me.Radio原点左上)
-        Me.Group原点.Location = New System.Drawing.Point(345, 599)
+        Me.Group原点.Location = New System.Drawing.Point(209, 3)
         Me.Group原点.Name = "Group原点"
         Me.Group原点.Size = New System.Drawing.Size(308, 43)
         Me.Group原点.Text = "原点"
@@ -10693,11 +10783,13 @@ Partial Public Class maincad
         '
         'Panel筋かい表
         '
-        Me.Panel筋かい表.Location = New System.Drawing.Point(412, 70)
+        Me.Panel筋かい表.Controls.Add(Me.GroupBox54)
+        Me.Panel筋かい表.Location = New System.Drawing.Point(255, 70)
         Me.Panel筋かい表.Name = "Panel筋かい表"
-        Me.Panel筋かい表.Size = New System.Drawing.Size(60, 40)
+        Me.Panel筋かい表.Size = New System.Drawing.Size(374, 68)
         Me.Panel筋かい表.AutoScroll = True
         Me.Panel筋かい表.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Panel筋かい表.Visible = False
         '
         'GroupBox54
         '
@@ -10710,12 +10802,9 @@ Partial Public Class maincad
         Me.GroupBox54.Controls.Add(Me.Label筋かい数２)
         Me.GroupBox54.Controls.Add(Me.Label筋かい数１)
         Me.GroupBox54.Controls.Add(Me.ShapeContainer3)
-        Me.GroupBox54.Controls.Add(Me.Button壁番号複写)
-        Me.GroupBox54.Controls.Add(Me.Button壁番号戻る)
-        Me.GroupBox54.Controls.Add(Me.ShapeContainer3)
-        Me.GroupBox54.Location = New System.Drawing.Point(3, 736)
+        Me.GroupBox54.Location = New System.Drawing.Point(3, 3)
         Me.GroupBox54.Name = "GroupBox54"
-        Me.GroupBox54.Size = New System.Drawing.Size(386, 68)
+        Me.GroupBox54.Size = New System.Drawing.Size(362, 57)
         Me.GroupBox54.Text = "GroupBox54"
         '
         'Label筋かい階４
@@ -10788,7 +10877,7 @@ Partial Public Class maincad
         Me.ShapeContainer3.Shapes.AddRange(New Microsoft.VisualBasic.PowerPacks.Shape() {Me.LineShape14, Me.LineShape13, Me.LineShape12, Me.LineShape11, Me.LineShape10, Me.LineShape9, Me.LineShape8, Me.LineShape7, Me.LineShape6, Me.LineShape5, Me.LineShape4, Me.LineShape3})
         Me.ShapeContainer3.Location = New System.Drawing.Point(0, 0)
         Me.ShapeContainer3.Name = "ShapeContainer3"
-        Me.ShapeContainer3.Size = New System.Drawing.Size(386, 68)
+        Me.ShapeContainer3.Size = New System.Drawing.Size(362, 57)
         '
         'LineShape14
         '
@@ -10888,7 +10977,7 @@ Partial Public Class maincad
         '
         'Button壁番号複写
         '
-        Me.Button壁番号複写.Location = New System.Drawing.Point(216, 37)
+        Me.Button壁番号複写.Location = New System.Drawing.Point(345, 3)
         Me.Button壁番号複写.Name = "Button壁番号複写"
         Me.Button壁番号複写.Size = New System.Drawing.Size(76, 23)
         Me.Button壁番号複写.Text = "壁番号複写"
@@ -10896,7 +10985,7 @@ Partial Public Class maincad
         '
         'Button壁番号戻る
         '
-        Me.Button壁番号戻る.Location = New System.Drawing.Point(298, 37)
+        Me.Button壁番号戻る.Location = New System.Drawing.Point(427, 3)
         Me.Button壁番号戻る.Name = "Button壁番号戻る"
         Me.Button壁番号戻る.Size = New System.Drawing.Size(76, 23)
         Me.Button壁番号戻る.Text = "壁番号戻る"
@@ -10913,11 +11002,25 @@ Partial Public Class maincad
         Me.Panel壁仕様設定.Controls.Add(Me.Label93)
         Me.Panel壁仕様設定.Controls.Add(Me.Label92)
         Me.Panel壁仕様設定.Controls.Add(Me.Label91)
-        Me.Panel壁仕様設定.Location = New System.Drawing.Point(122, 70)
+        Me.Panel壁仕様設定.Controls.Add(Me.GroupBox55)
+        Me.Panel壁仕様設定.Controls.Add(Me.Check筋かい切替)
+        Me.Panel壁仕様設定.Controls.Add(Me.Label335)
+        Me.Panel壁仕様設定.Controls.Add(Me.Label壁仕倍率計)
+        Me.Panel壁仕様設定.Controls.Add(Me.Label333)
+        Me.Panel壁仕様設定.Controls.Add(Me.List告示壁倍率)
+        Me.Panel壁仕様設定.Controls.Add(Me.LabelＮ値倍率計)
+        Me.Panel壁仕様設定.Controls.Add(Me.Label336)
+        Me.Panel壁仕様設定.Controls.Add(Me.TextＮ値倍率３)
+        Me.Panel壁仕様設定.Controls.Add(Me.TextＮ値倍率２)
+        Me.Panel壁仕様設定.Controls.Add(Me.TextＮ値倍率１)
+        Me.Panel壁仕様設定.Controls.Add(Me.CheckＮ値用倍率)
+        Me.Panel壁仕様設定.Controls.Add(Me.Check高壁倍率)
+        Me.Panel壁仕様設定.Location = New System.Drawing.Point(38, 70)
         Me.Panel壁仕様設定.Name = "Panel壁仕様設定"
-        Me.Panel壁仕様設定.Size = New System.Drawing.Size(640, 34)
+        Me.Panel壁仕様設定.Size = New System.Drawing.Size(808, 158)
         Me.Panel壁仕様設定.AutoScroll = True
         Me.Panel壁仕様設定.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Panel壁仕様設定.Visible = False
         Me.Panel壁仕様設定.Tag = "1"
         '
         'Button壁仕メモ
@@ -11007,7 +11110,7 @@ Partial Public Class maincad
         Me.GroupBox55.Controls.Add(Me.Text壁仕要素３)
         Me.GroupBox55.Controls.Add(Me.Text壁仕要素２)
         Me.GroupBox55.Controls.Add(Me.Text壁仕要素１)
-        Me.GroupBox55.Location = New System.Drawing.Point(395, 736)
+        Me.GroupBox55.Location = New System.Drawing.Point(3, 32)
         Me.GroupBox55.Name = "GroupBox55"
         Me.GroupBox55.Size = New System.Drawing.Size(382, 93)
         Me.GroupBox55.Text = "GroupBox55"
@@ -11122,6 +11225,7 @@ Partial Public Class maincad
         Me.Panel属性移動.Size = New System.Drawing.Size(350, 34)
         Me.Panel属性移動.AutoScroll = True
         Me.Panel属性移動.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Panel属性移動.Visible = False
         '
         'Button属性移動設定
         '
@@ -11169,6 +11273,7 @@ Partial Public Class maincad
         Me.Panel部屋名編集.Size = New System.Drawing.Size(343, 34)
         Me.Panel部屋名編集.AutoScroll = True
         Me.Panel部屋名編集.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Panel部屋名編集.Visible = False
         '
         'Button部屋名編集戻る
         '
@@ -11209,6 +11314,7 @@ Partial Public Class maincad
         Me.Panel進捗.Size = New System.Drawing.Size(346, 34)
         Me.Panel進捗.AutoScroll = True
         Me.Panel進捗.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Panel進捗.Visible = False
         '
         'ProgressBar進捗
         '
@@ -11227,7 +11333,7 @@ Partial Public Class maincad
         'Group特壁倍率
         '
         Me.Group特壁倍率.Controls.Add(Me.Text特壁倍率)
-        Me.Group特壁倍率.Location = New System.Drawing.Point(3, 835)
+        Me.Group特壁倍率.Location = New System.Drawing.Point(523, 3)
         Me.Group特壁倍率.Name = "Group特壁倍率"
         Me.Group特壁倍率.Size = New System.Drawing.Size(78, 46)
         Me.Group特壁倍率.Text = "特壁倍率"
@@ -11248,10 +11354,9 @@ Partial Public Class maincad
         Me.Group特筋かい.Controls.Add(Me.Radio特壁筋30)
         Me.Group特筋かい.Controls.Add(Me.Radio特壁筋なし)
         Me.Group特筋かい.Controls.Add(Me.Label壁仕倍率４)
-        Me.Group特筋かい.Controls.Add(Me.Check筋かい切替)
-        Me.Group特筋かい.Location = New System.Drawing.Point(87, 835)
+        Me.Group特筋かい.Location = New System.Drawing.Point(3, 109)
         Me.Group特筋かい.Name = "Group特筋かい"
-        Me.Group特筋かい.Size = New System.Drawing.Size(337, 87)
+        Me.Group特筋かい.Size = New System.Drawing.Size(337, 65)
         Me.Group特筋かい.Text = "特筋かい"
         '
         'Radio特壁筋902
@@ -11346,7 +11451,7 @@ Partial Public Class maincad
         '
         'Check筋かい切替
         '
-        Me.Check筋かい切替.Location = New System.Drawing.Point(6, 63)
+        Me.Check筋かい切替.Location = New System.Drawing.Point(391, 32)
         Me.Check筋かい切替.Name = "Check筋かい切替"
         Me.Check筋かい切替.AutoSize = True
         Me.Check筋かい切替.Size = New System.Drawing.Size(80, 16)
@@ -11367,7 +11472,7 @@ Partial Public Class maincad
         Me.Group性能屋根.Controls.Add(Me.サブパネルButton)
         Me.Group性能屋根.Controls.Add(Me.ListBox5)
         Me.Group性能屋根.Controls.Add(Me.ListBox6)
-        Me.Group性能屋根.Location = New System.Drawing.Point(3, 436)
+        Me.Group性能屋根.Location = New System.Drawing.Point(3, 3)
         Me.Group性能屋根.Name = "Group性能屋根"
         Me.Group性能屋根.Size = New System.Drawing.Size(390, 325)
         Me.Group性能屋根.Text = "性能屋根"
@@ -11517,19 +11622,21 @@ Partial Public Class maincad
         '
         'RadioButton三角編集
         '
-        Me.RadioButton三角編集.Location = New System.Drawing.Point(348, 107)
+        Me.RadioButton三角編集.Location = New System.Drawing.Point(4, 677)
         Me.RadioButton三角編集.Name = "RadioButton三角編集"
-        Me.RadioButton三角編集.AutoSize = True
-        Me.RadioButton三角編集.Size = New System.Drawing.Size(68, 16)
+        Me.RadioButton三角編集.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton三角編集.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton三角編集.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton三角編集.Text = "三角編集"
         Me.RadioButton三角編集.Tag = "78"
         '
         'RadioButton計測
         '
-        Me.RadioButton計測.Location = New System.Drawing.Point(422, 107)
+        Me.RadioButton計測.Location = New System.Drawing.Point(27, 677)
         Me.RadioButton計測.Name = "RadioButton計測"
-        Me.RadioButton計測.AutoSize = True
-        Me.RadioButton計測.Size = New System.Drawing.Size(44, 16)
+        Me.RadioButton計測.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton計測.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton計測.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton計測.Text = "計測"
         Me.RadioButton計測.Tag = "110"
         '
@@ -11543,6 +11650,7 @@ Partial Public Class maincad
         Me.Panel計測.Size = New System.Drawing.Size(168, 23)
         Me.Panel計測.AutoScroll = True
         Me.Panel計測.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Panel計測.Visible = False
         '
         'Label1
         '
@@ -11578,7 +11686,7 @@ Partial Public Class maincad
         Me.Group壁種類.Controls.Add(Me.Label3)
         Me.Group壁種類.Controls.Add(Me.Label特殊壁仕様)
         Me.Group壁種類.Controls.Add(Me.Label特殊壁仕様2)
-        Me.Group壁種類.Location = New System.Drawing.Point(430, 835)
+        Me.Group壁種類.Location = New System.Drawing.Point(346, 109)
         Me.Group壁種類.Name = "Group壁種類"
         Me.Group壁種類.Size = New System.Drawing.Size(356, 65)
         Me.Group壁種類.Text = "壁種類"
@@ -11646,10 +11754,11 @@ Partial Public Class maincad
         '
         'RadioButton選択2
         '
-        Me.RadioButton選択2.Location = New System.Drawing.Point(472, 107)
+        Me.RadioButton選択2.Location = New System.Drawing.Point(4, 700)
         Me.RadioButton選択2.Name = "RadioButton選択2"
-        Me.RadioButton選択2.AutoSize = True
-        Me.RadioButton選択2.Size = New System.Drawing.Size(51, 16)
+        Me.RadioButton選択2.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton選択2.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton選択2.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton選択2.Text = "選択2"
         Me.RadioButton選択2.Tag = "111"
         '
@@ -11702,7 +11811,7 @@ Partial Public Class maincad
         Me.Group特殊床倍率.Controls.Add(Me.Text床倍率4)
         Me.Group特殊床倍率.Controls.Add(Me.Text床倍率3)
         Me.Group特殊床倍率.Controls.Add(Me.Text床倍率2)
-        Me.Group特殊床倍率.Location = New System.Drawing.Point(3, 928)
+        Me.Group特殊床倍率.Location = New System.Drawing.Point(3, 180)
         Me.Group特殊床倍率.Name = "Group特殊床倍率"
         Me.Group特殊床倍率.Size = New System.Drawing.Size(390, 114)
         Me.Group特殊床倍率.Text = "特殊床倍率"
@@ -11842,6 +11951,7 @@ Partial Public Class maincad
         Me.Panelドラッグドロップ.Size = New System.Drawing.Size(378, 99)
         Me.Panelドラッグドロップ.AutoScroll = True
         Me.Panelドラッグドロップ.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Panelドラッグドロップ.Visible = False
         Me.Panelドラッグドロップ.AllowDrop = True
         '
         'Label14
@@ -11929,6 +12039,7 @@ Partial Public Class maincad
         Me.Panel計算内容変更.Size = New System.Drawing.Size(778, 128)
         Me.Panel計算内容変更.AutoScroll = True
         Me.Panel計算内容変更.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Panel計算内容変更.Visible = False
         '
         'Label304
         '
@@ -12107,7 +12218,7 @@ Partial Public Class maincad
         '
         Me.Group壁率比面積.Controls.Add(Me.CheckＤＦ壁率比面積)
         Me.Group壁率比面積.Controls.Add(Me.ButtonＤＦ壁率比面積元)
-        Me.Group壁率比面積.Location = New System.Drawing.Point(3, 127)
+        Me.Group壁率比面積.Location = New System.Drawing.Point(3, 464)
         Me.Group壁率比面積.Name = "Group壁率比面積"
         Me.Group壁率比面積.Size = New System.Drawing.Size(240, 50)
         Me.Group壁率比面積.Text = "壁率比面積"
@@ -12141,7 +12252,7 @@ Partial Public Class maincad
         Me.Group壁率比面積３階.Controls.Add(Me.Label109)
         Me.Group壁率比面積３階.Controls.Add(Me.Numeric３階壁率面積下)
         Me.Group壁率比面積３階.Controls.Add(Me.Numeric３階壁率面積上)
-        Me.Group壁率比面積３階.Location = New System.Drawing.Point(249, 127)
+        Me.Group壁率比面積３階.Location = New System.Drawing.Point(249, 464)
         Me.Group壁率比面積３階.Name = "Group壁率比面積３階"
         Me.Group壁率比面積３階.Size = New System.Drawing.Size(384, 96)
         Me.Group壁率比面積３階.Text = "壁率比面積３階"
@@ -12248,7 +12359,7 @@ Partial Public Class maincad
         Me.Group壁率比面積２階.Controls.Add(Me.Label77)
         Me.Group壁率比面積２階.Controls.Add(Me.Numeric２階壁率面積下)
         Me.Group壁率比面積２階.Controls.Add(Me.Numeric２階壁率面積上)
-        Me.Group壁率比面積２階.Location = New System.Drawing.Point(3, 229)
+        Me.Group壁率比面積２階.Location = New System.Drawing.Point(3, 566)
         Me.Group壁率比面積２階.Name = "Group壁率比面積２階"
         Me.Group壁率比面積２階.Size = New System.Drawing.Size(384, 96)
         Me.Group壁率比面積２階.Text = "壁率比面積２階"
@@ -12356,7 +12467,7 @@ Partial Public Class maincad
         Me.Group壁率比面積１階.Controls.Add(Me.Numeric１階壁率面積下)
         Me.Group壁率比面積１階.Controls.Add(Me.Numeric１階壁率面積上)
         Me.Group壁率比面積１階.Controls.Add(Me.Label17)
-        Me.Group壁率比面積１階.Location = New System.Drawing.Point(393, 229)
+        Me.Group壁率比面積１階.Location = New System.Drawing.Point(393, 566)
         Me.Group壁率比面積１階.Name = "Group壁率比面積１階"
         Me.Group壁率比面積１階.Size = New System.Drawing.Size(384, 96)
         Me.Group壁率比面積１階.Text = "壁率比面積１階"
@@ -12469,73 +12580,81 @@ Partial Public Class maincad
         '
         'RadioButton壁長ライン
         '
-        Me.RadioButton壁長ライン.Location = New System.Drawing.Point(68, 41)
+        Me.RadioButton壁長ライン.Location = New System.Drawing.Point(4, 148)
         Me.RadioButton壁長ライン.Name = "RadioButton壁長ライン"
-        Me.RadioButton壁長ライン.AutoSize = True
-        Me.RadioButton壁長ライン.Size = New System.Drawing.Size(80, 16)
+        Me.RadioButton壁長ライン.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton壁長ライン.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton壁長ライン.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton壁長ライン.Text = "壁長ライン"
         Me.RadioButton壁長ライン.Tag = "14"
         '
         'RadioButton面積ライン
         '
-        Me.RadioButton面積ライン.Location = New System.Drawing.Point(154, 41)
+        Me.RadioButton面積ライン.Location = New System.Drawing.Point(27, 148)
         Me.RadioButton面積ライン.Name = "RadioButton面積ライン"
-        Me.RadioButton面積ライン.AutoSize = True
-        Me.RadioButton面積ライン.Size = New System.Drawing.Size(80, 16)
+        Me.RadioButton面積ライン.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton面積ライン.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton面積ライン.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton面積ライン.Text = "面積ライン"
         Me.RadioButton面積ライン.Tag = "13"
         '
         'RadioButton内壁ライン
         '
-        Me.RadioButton内壁ライン.Location = New System.Drawing.Point(529, 107)
+        Me.RadioButton内壁ライン.Location = New System.Drawing.Point(27, 700)
         Me.RadioButton内壁ライン.Name = "RadioButton内壁ライン"
-        Me.RadioButton内壁ライン.AutoSize = True
-        Me.RadioButton内壁ライン.Size = New System.Drawing.Size(80, 16)
+        Me.RadioButton内壁ライン.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton内壁ライン.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton内壁ライン.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton内壁ライン.Text = "内壁ライン"
         Me.RadioButton内壁ライン.Tag = "112"
         '
         'RadioButton外壁ライン
         '
-        Me.RadioButton外壁ライン.Location = New System.Drawing.Point(615, 107)
+        Me.RadioButton外壁ライン.Location = New System.Drawing.Point(4, 723)
         Me.RadioButton外壁ライン.Name = "RadioButton外壁ライン"
-        Me.RadioButton外壁ライン.AutoSize = True
-        Me.RadioButton外壁ライン.Size = New System.Drawing.Size(80, 16)
+        Me.RadioButton外壁ライン.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton外壁ライン.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton外壁ライン.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton外壁ライン.Text = "外壁ライン"
         Me.RadioButton外壁ライン.Tag = "120"
         '
         'RadioButton小屋裏ライン
         '
-        Me.RadioButton小屋裏ライン.Location = New System.Drawing.Point(701, 107)
+        Me.RadioButton小屋裏ライン.Location = New System.Drawing.Point(27, 723)
         Me.RadioButton小屋裏ライン.Name = "RadioButton小屋裏ライン"
-        Me.RadioButton小屋裏ライン.AutoSize = True
-        Me.RadioButton小屋裏ライン.Size = New System.Drawing.Size(92, 16)
+        Me.RadioButton小屋裏ライン.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton小屋裏ライン.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton小屋裏ライン.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton小屋裏ライン.Text = "小屋裏ライン"
         Me.RadioButton小屋裏ライン.Tag = "121"
         '
         'RadioButtonバルライン
         '
-        Me.RadioButtonバルライン.Location = New System.Drawing.Point(6, 129)
+        Me.RadioButtonバルライン.Location = New System.Drawing.Point(4, 746)
         Me.RadioButtonバルライン.Name = "RadioButtonバルライン"
-        Me.RadioButtonバルライン.AutoSize = True
-        Me.RadioButtonバルライン.Size = New System.Drawing.Size(80, 16)
+        Me.RadioButtonバルライン.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButtonバルライン.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButtonバルライン.Size = New System.Drawing.Size(23, 23)
         Me.RadioButtonバルライン.Text = "バルライン"
         Me.RadioButtonバルライン.Tag = "122"
         '
         'RadioButton屋根ライン
         '
-        Me.RadioButton屋根ライン.Location = New System.Drawing.Point(92, 129)
+        Me.RadioButton屋根ライン.Location = New System.Drawing.Point(27, 746)
         Me.RadioButton屋根ライン.Name = "RadioButton屋根ライン"
-        Me.RadioButton屋根ライン.AutoSize = True
-        Me.RadioButton屋根ライン.Size = New System.Drawing.Size(80, 16)
+        Me.RadioButton屋根ライン.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton屋根ライン.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton屋根ライン.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton屋根ライン.Text = "屋根ライン"
         Me.RadioButton屋根ライン.Tag = "123"
         '
         'RadioButton床面積ライン
         '
-        Me.RadioButton床面積ライン.Location = New System.Drawing.Point(178, 129)
+        Me.RadioButton床面積ライン.Location = New System.Drawing.Point(4, 769)
         Me.RadioButton床面積ライン.Name = "RadioButton床面積ライン"
-        Me.RadioButton床面積ライン.AutoSize = True
-        Me.RadioButton床面積ライン.Size = New System.Drawing.Size(92, 16)
+        Me.RadioButton床面積ライン.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton床面積ライン.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton床面積ライン.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton床面積ライン.Text = "床面積ライン"
         Me.RadioButton床面積ライン.Tag = "124"
         '
@@ -12557,8 +12676,6 @@ Partial Public Class maincad
         '
         'Panel詳細建物重量
         '
-        Me.Panel詳細建物重量.Controls.Add(Me.Group耐風屋根勾配)
-        Me.Panel詳細建物重量.Controls.Add(Me.GroupBox49)
         Me.Panel詳細建物重量.Controls.Add(Me.Group性能屋根)
         Me.Panel詳細建物重量.Controls.Add(Me.Group布基礎重量)
         Me.Panel詳細建物重量.Controls.Add(Me.Groupベタ基礎)
@@ -12585,15 +12702,14 @@ Partial Public Class maincad
         Me.Panel詳細建物重量.Controls.Add(Me.Group布基礎概算)
         Me.Panel詳細建物重量.Controls.Add(Me.Groupベタ基礎概算)
         Me.Panel詳細建物重量.Controls.Add(Me.GroupBox67)
-        Me.Panel詳細建物重量.Controls.Add(Me.GroupBox68)
         Me.Panel詳細建物重量.Controls.Add(Me.GroupBox103)
         Me.Panel詳細建物重量.Controls.Add(Me.GroupBox69)
+        Me.Panel詳細建物重量.Controls.Add(Me.Group風圧力係数)
         Me.Panel詳細建物重量.Controls.Add(Me.Group小屋太陽Ｐ)
         Me.Panel詳細建物重量.Controls.Add(Me.Group建物重量算出諸元)
+        Me.Panel詳細建物重量.Controls.Add(Me.GroupBox83)
         Me.Panel詳細建物重量.Controls.Add(Me.GroupBox73)
         Me.Panel詳細建物重量.Controls.Add(Me.GroupBox51)
-        Me.Panel詳細建物重量.Controls.Add(Me.Group柱負担入力２階)
-        Me.Panel詳細建物重量.Controls.Add(Me.Group柱負担入力１階)
         Me.Panel詳細建物重量.Controls.Add(Me.GroupBox74)
         Me.Panel詳細建物重量.Controls.Add(Me.GroupBox100)
         Me.Panel詳細建物重量.Controls.Add(Me.GroupBox115)
@@ -12610,6 +12726,7 @@ Partial Public Class maincad
         Me.Panel詳細建物重量.Controls.Add(Me.GroupBox65)
         Me.Panel詳細建物重量.Controls.Add(Me.GroupBox126)
         Me.Panel詳細建物重量.Controls.Add(Me.GroupBox112)
+        Me.Panel詳細建物重量.Controls.Add(Me.GroupBox113)
         Me.Panel詳細建物重量.Controls.Add(Me.Group建物軒勾配)
         Me.Panel詳細建物重量.Controls.Add(Me.Group詳細建物辺長2)
         Me.Panel詳細建物重量.Controls.Add(Me.Group詳細建物辺長1)
@@ -12619,7 +12736,7 @@ Partial Public Class maincad
         Me.Panel詳細建物重量.Controls.Add(Me.Group屋根重量2)
         Me.Panel詳細建物重量.Location = New System.Drawing.Point(3, 3)
         Me.Panel詳細建物重量.Name = "Panel詳細建物重量"
-        Me.Panel詳細建物重量.Size = New System.Drawing.Size(804, 5087)
+        Me.Panel詳細建物重量.Size = New System.Drawing.Size(804, 4758)
         Me.Panel詳細建物重量.AutoScroll = True
         '
         'Group布基礎重量
@@ -12654,7 +12771,7 @@ Partial Public Class maincad
         Me.Group布基礎重量.Controls.Add(Me.Text布基礎コン重)
         Me.Group布基礎重量.Controls.Add(Me.Button布基礎重量計算)
         Me.Group布基礎重量.Controls.Add(Me.Label258)
-        Me.Group布基礎重量.Location = New System.Drawing.Point(3, 767)
+        Me.Group布基礎重量.Location = New System.Drawing.Point(3, 334)
         Me.Group布基礎重量.Name = "Group布基礎重量"
         Me.Group布基礎重量.Size = New System.Drawing.Size(752, 104)
         Me.Group布基礎重量.Text = "布基礎重量"
@@ -12896,7 +13013,7 @@ Partial Public Class maincad
         Me.Groupベタ基礎.Controls.Add(Me.Textベタ基礎外立重)
         Me.Groupベタ基礎.Controls.Add(Me.Label209)
         Me.Groupベタ基礎.Controls.Add(Me.Label210)
-        Me.Groupベタ基礎.Location = New System.Drawing.Point(3, 877)
+        Me.Groupベタ基礎.Location = New System.Drawing.Point(3, 444)
         Me.Groupベタ基礎.Name = "Groupベタ基礎"
         Me.Groupベタ基礎.Size = New System.Drawing.Size(738, 100)
         Me.Groupベタ基礎.Text = "ベタ基礎"
@@ -13082,7 +13199,7 @@ Partial Public Class maincad
         '
         'Group床重量3
         '
-        Me.Group床重量3.Location = New System.Drawing.Point(3, 983)
+        Me.Group床重量3.Location = New System.Drawing.Point(3, 550)
         Me.Group床重量3.Name = "Group床重量3"
         Me.Group床重量3.Size = New System.Drawing.Size(60, 40)
         Me.Group床重量3.Text = "床重量3"
@@ -13109,7 +13226,7 @@ Partial Public Class maincad
         Me.GroupBox23.Controls.Add(Me.Label25)
         Me.GroupBox23.Controls.Add(Me.Label204)
         Me.GroupBox23.Controls.Add(Me.Radio床仕上30)
-        Me.GroupBox23.Location = New System.Drawing.Point(69, 983)
+        Me.GroupBox23.Location = New System.Drawing.Point(69, 550)
         Me.GroupBox23.Name = "GroupBox23"
         Me.GroupBox23.Size = New System.Drawing.Size(381, 122)
         Me.GroupBox23.Text = "GroupBox23"
@@ -13269,7 +13386,7 @@ Partial Public Class maincad
         Me.Group内壁重量3.Controls.Add(Me.Button内壁面積計算3)
         Me.Group内壁重量3.Controls.Add(Me.Text内壁重量3)
         Me.Group内壁重量3.Controls.Add(Me.Text内壁面積3)
-        Me.Group内壁重量3.Location = New System.Drawing.Point(3, 1111)
+        Me.Group内壁重量3.Location = New System.Drawing.Point(3, 678)
         Me.Group内壁重量3.Name = "Group内壁重量3"
         Me.Group内壁重量3.Size = New System.Drawing.Size(365, 133)
         Me.Group内壁重量3.Text = "内壁重量3"
@@ -13398,7 +13515,7 @@ Partial Public Class maincad
         Me.GroupBox24.Controls.Add(Me.Label195)
         Me.GroupBox24.Controls.Add(Me.Label196)
         Me.GroupBox24.Controls.Add(Me.Radio内壁仕上30)
-        Me.GroupBox24.Location = New System.Drawing.Point(374, 1111)
+        Me.GroupBox24.Location = New System.Drawing.Point(374, 678)
         Me.GroupBox24.Name = "GroupBox24"
         Me.GroupBox24.Size = New System.Drawing.Size(320, 65)
         Me.GroupBox24.Text = "GroupBox24"
@@ -13454,7 +13571,7 @@ Partial Public Class maincad
         Me.Group外壁重量3.Controls.Add(Me.Button外壁面積計算3)
         Me.Group外壁重量3.Controls.Add(Me.Text外壁重量3)
         Me.Group外壁重量3.Controls.Add(Me.Text外壁面積3)
-        Me.Group外壁重量3.Location = New System.Drawing.Point(3, 1250)
+        Me.Group外壁重量3.Location = New System.Drawing.Point(3, 817)
         Me.Group外壁重量3.Name = "Group外壁重量3"
         Me.Group外壁重量3.Size = New System.Drawing.Size(365, 133)
         Me.Group外壁重量3.Text = "外壁重量3"
@@ -13584,7 +13701,7 @@ Partial Public Class maincad
         Me.GroupBox25.Controls.Add(Me.Label186)
         Me.GroupBox25.Controls.Add(Me.Label187)
         Me.GroupBox25.Controls.Add(Me.Radio外壁仕上30)
-        Me.GroupBox25.Location = New System.Drawing.Point(374, 1250)
+        Me.GroupBox25.Location = New System.Drawing.Point(374, 817)
         Me.GroupBox25.Name = "GroupBox25"
         Me.GroupBox25.Size = New System.Drawing.Size(342, 65)
         Me.GroupBox25.Text = "GroupBox25"
@@ -13643,7 +13760,7 @@ Partial Public Class maincad
         Me.Groupバルコニー重量2.Controls.Add(Me.Textバル面積2)
         Me.Groupバルコニー重量2.Controls.Add(Me.Label161)
         Me.Groupバルコニー重量2.Controls.Add(Me.Label162)
-        Me.Groupバルコニー重量2.Location = New System.Drawing.Point(3, 1389)
+        Me.Groupバルコニー重量2.Location = New System.Drawing.Point(3, 956)
         Me.Groupバルコニー重量2.Name = "Groupバルコニー重量2"
         Me.Groupバルコニー重量2.Size = New System.Drawing.Size(370, 100)
         Me.Groupバルコニー重量2.Text = "バルコニー重量2"
@@ -13734,7 +13851,7 @@ Partial Public Class maincad
         '
         'Group床重量2
         '
-        Me.Group床重量2.Location = New System.Drawing.Point(379, 1389)
+        Me.Group床重量2.Location = New System.Drawing.Point(379, 956)
         Me.Group床重量2.Name = "Group床重量2"
         Me.Group床重量2.Size = New System.Drawing.Size(60, 40)
         Me.Group床重量2.Text = "床重量2"
@@ -13761,7 +13878,7 @@ Partial Public Class maincad
         Me.GroupBox30.Controls.Add(Me.Label156)
         Me.GroupBox30.Controls.Add(Me.Label157)
         Me.GroupBox30.Controls.Add(Me.Radio床仕上20)
-        Me.GroupBox30.Location = New System.Drawing.Point(3, 1495)
+        Me.GroupBox30.Location = New System.Drawing.Point(3, 1062)
         Me.GroupBox30.Name = "GroupBox30"
         Me.GroupBox30.Size = New System.Drawing.Size(388, 122)
         Me.GroupBox30.Text = "GroupBox30"
@@ -13921,7 +14038,7 @@ Partial Public Class maincad
         Me.Group内壁重量2.Controls.Add(Me.Button内壁面積計算2)
         Me.Group内壁重量2.Controls.Add(Me.Text内壁重量2)
         Me.Group内壁重量2.Controls.Add(Me.Text内壁面積2)
-        Me.Group内壁重量2.Location = New System.Drawing.Point(397, 1495)
+        Me.Group内壁重量2.Location = New System.Drawing.Point(397, 1062)
         Me.Group内壁重量2.Name = "Group内壁重量2"
         Me.Group内壁重量2.Size = New System.Drawing.Size(344, 133)
         Me.Group内壁重量2.Text = "内壁重量2"
@@ -14050,7 +14167,7 @@ Partial Public Class maincad
         Me.GroupBox31.Controls.Add(Me.Label89)
         Me.GroupBox31.Controls.Add(Me.Label111)
         Me.GroupBox31.Controls.Add(Me.Radio内壁仕上20)
-        Me.GroupBox31.Location = New System.Drawing.Point(3, 1634)
+        Me.GroupBox31.Location = New System.Drawing.Point(3, 1201)
         Me.GroupBox31.Name = "GroupBox31"
         Me.GroupBox31.Size = New System.Drawing.Size(313, 65)
         Me.GroupBox31.Text = "GroupBox31"
@@ -14106,7 +14223,7 @@ Partial Public Class maincad
         Me.Group外壁重量2.Controls.Add(Me.Button外壁面積計算2)
         Me.Group外壁重量2.Controls.Add(Me.Text外壁重量2)
         Me.Group外壁重量2.Controls.Add(Me.Text外壁面積2)
-        Me.Group外壁重量2.Location = New System.Drawing.Point(322, 1634)
+        Me.Group外壁重量2.Location = New System.Drawing.Point(322, 1201)
         Me.Group外壁重量2.Name = "Group外壁重量2"
         Me.Group外壁重量2.Size = New System.Drawing.Size(365, 133)
         Me.Group外壁重量2.Text = "外壁重量2"
@@ -14236,7 +14353,7 @@ Partial Public Class maincad
         Me.GroupBox32.Controls.Add(Me.Label124)
         Me.GroupBox32.Controls.Add(Me.Label125)
         Me.GroupBox32.Controls.Add(Me.Radio外壁仕上20)
-        Me.GroupBox32.Location = New System.Drawing.Point(3, 1773)
+        Me.GroupBox32.Location = New System.Drawing.Point(3, 1340)
         Me.GroupBox32.Name = "GroupBox32"
         Me.GroupBox32.Size = New System.Drawing.Size(342, 65)
         Me.GroupBox32.Text = "GroupBox32"
@@ -14295,7 +14412,7 @@ Partial Public Class maincad
         Me.Groupバルコニー重量1.Controls.Add(Me.Textバル面積1)
         Me.Groupバルコニー重量1.Controls.Add(Me.Label223)
         Me.Groupバルコニー重量1.Controls.Add(Me.Label224)
-        Me.Groupバルコニー重量1.Location = New System.Drawing.Point(351, 1773)
+        Me.Groupバルコニー重量1.Location = New System.Drawing.Point(351, 1340)
         Me.Groupバルコニー重量1.Name = "Groupバルコニー重量1"
         Me.Groupバルコニー重量1.Size = New System.Drawing.Size(370, 100)
         Me.Groupバルコニー重量1.Text = "バルコニー重量1"
@@ -14386,7 +14503,7 @@ Partial Public Class maincad
         '
         'Group床重量1
         '
-        Me.Group床重量1.Location = New System.Drawing.Point(727, 1773)
+        Me.Group床重量1.Location = New System.Drawing.Point(727, 1340)
         Me.Group床重量1.Name = "Group床重量1"
         Me.Group床重量1.Size = New System.Drawing.Size(60, 40)
         Me.Group床重量1.Text = "床重量1"
@@ -14413,7 +14530,7 @@ Partial Public Class maincad
         Me.GroupBox59.Controls.Add(Me.Label234)
         Me.GroupBox59.Controls.Add(Me.Label235)
         Me.GroupBox59.Controls.Add(Me.Radio床仕上10)
-        Me.GroupBox59.Location = New System.Drawing.Point(3, 1879)
+        Me.GroupBox59.Location = New System.Drawing.Point(3, 1446)
         Me.GroupBox59.Name = "GroupBox59"
         Me.GroupBox59.Size = New System.Drawing.Size(388, 122)
         Me.GroupBox59.Text = "GroupBox59"
@@ -14573,7 +14690,7 @@ Partial Public Class maincad
         Me.Group内壁重量1.Controls.Add(Me.Button内壁面積計算1)
         Me.Group内壁重量1.Controls.Add(Me.Text内壁重量1)
         Me.Group内壁重量1.Controls.Add(Me.Text内壁面積1)
-        Me.Group内壁重量1.Location = New System.Drawing.Point(397, 1879)
+        Me.Group内壁重量1.Location = New System.Drawing.Point(397, 1446)
         Me.Group内壁重量1.Name = "Group内壁重量1"
         Me.Group内壁重量1.Size = New System.Drawing.Size(365, 133)
         Me.Group内壁重量1.Text = "内壁重量1"
@@ -14702,7 +14819,7 @@ Partial Public Class maincad
         Me.GroupBox60.Controls.Add(Me.Label243)
         Me.GroupBox60.Controls.Add(Me.Label246)
         Me.GroupBox60.Controls.Add(Me.Radio内壁仕上10)
-        Me.GroupBox60.Location = New System.Drawing.Point(3, 2018)
+        Me.GroupBox60.Location = New System.Drawing.Point(3, 1585)
         Me.GroupBox60.Name = "GroupBox60"
         Me.GroupBox60.Size = New System.Drawing.Size(320, 65)
         Me.GroupBox60.Text = "GroupBox60"
@@ -14758,7 +14875,7 @@ Partial Public Class maincad
         Me.Group外壁重量1.Controls.Add(Me.Button外壁面積計算1)
         Me.Group外壁重量1.Controls.Add(Me.Text外壁重量1)
         Me.Group外壁重量1.Controls.Add(Me.Text外壁面積1)
-        Me.Group外壁重量1.Location = New System.Drawing.Point(329, 2018)
+        Me.Group外壁重量1.Location = New System.Drawing.Point(329, 1585)
         Me.Group外壁重量1.Name = "Group外壁重量1"
         Me.Group外壁重量1.Size = New System.Drawing.Size(365, 133)
         Me.Group外壁重量1.Text = "外壁重量1"
@@ -14888,7 +15005,7 @@ Partial Public Class maincad
         Me.GroupBox61.Controls.Add(Me.Label265)
         Me.GroupBox61.Controls.Add(Me.Label266)
         Me.GroupBox61.Controls.Add(Me.Radio外壁仕上10)
-        Me.GroupBox61.Location = New System.Drawing.Point(3, 2157)
+        Me.GroupBox61.Location = New System.Drawing.Point(3, 1724)
         Me.GroupBox61.Name = "GroupBox61"
         Me.GroupBox61.Size = New System.Drawing.Size(342, 65)
         Me.GroupBox61.Text = "GroupBox61"
@@ -14935,7 +15052,7 @@ Partial Public Class maincad
         '
         'Groupベタ基礎概算必要地耐力
         '
-        Me.Groupベタ基礎概算必要地耐力.Location = New System.Drawing.Point(3, 561)
+        Me.Groupベタ基礎概算必要地耐力.Location = New System.Drawing.Point(3, 3)
         Me.Groupベタ基礎概算必要地耐力.Name = "Groupベタ基礎概算必要地耐力"
         Me.Groupベタ基礎概算必要地耐力.Size = New System.Drawing.Size(60, 40)
         Me.Groupベタ基礎概算必要地耐力.Text = "ベタ基礎概算必要地耐力"
@@ -14958,7 +15075,7 @@ Partial Public Class maincad
         Me.Group布基礎概算.Controls.Add(Me.Label287)
         Me.Group布基礎概算.Controls.Add(Me.Label288)
         Me.Group布基礎概算.Controls.Add(Me.Text布地耐力平家均)
-        Me.Group布基礎概算.Location = New System.Drawing.Point(351, 2157)
+        Me.Group布基礎概算.Location = New System.Drawing.Point(351, 1724)
         Me.Group布基礎概算.Name = "Group布基礎概算"
         Me.Group布基礎概算.Size = New System.Drawing.Size(390, 125)
         Me.Group布基礎概算.Text = "布基礎概算"
@@ -15081,7 +15198,7 @@ Partial Public Class maincad
         Me.Groupベタ基礎概算.Controls.Add(Me.Label289)
         Me.Groupベタ基礎概算.Controls.Add(Me.Label290)
         Me.Groupベタ基礎概算.Controls.Add(Me.Text地耐力平家)
-        Me.Groupベタ基礎概算.Location = New System.Drawing.Point(3, 2288)
+        Me.Groupベタ基礎概算.Location = New System.Drawing.Point(3, 1855)
         Me.Groupベタ基礎概算.Name = "Groupベタ基礎概算"
         Me.Groupベタ基礎概算.Size = New System.Drawing.Size(358, 50)
         Me.Groupベタ基礎概算.Text = "ベタ基礎概算"
@@ -15130,7 +15247,7 @@ Partial Public Class maincad
         Me.GroupBox66.Controls.Add(Me.Label292)
         Me.GroupBox66.Controls.Add(Me.Label293)
         Me.GroupBox66.Controls.Add(Me.Text地耐力床面1)
-        Me.GroupBox66.Location = New System.Drawing.Point(3, 331)
+        Me.GroupBox66.Location = New System.Drawing.Point(3, 668)
         Me.GroupBox66.Name = "GroupBox66"
         Me.GroupBox66.Size = New System.Drawing.Size(328, 75)
         Me.GroupBox66.Text = "GroupBox66"
@@ -15197,7 +15314,7 @@ Partial Public Class maincad
         Me.GroupBox67.Controls.Add(Me.Label297)
         Me.GroupBox67.Controls.Add(Me.Label298)
         Me.GroupBox67.Controls.Add(Me.Text地耐力重量1)
-        Me.GroupBox67.Location = New System.Drawing.Point(367, 2288)
+        Me.GroupBox67.Location = New System.Drawing.Point(367, 1855)
         Me.GroupBox67.Name = "GroupBox67"
         Me.GroupBox67.Size = New System.Drawing.Size(382, 100)
         Me.GroupBox67.Text = "GroupBox67"
@@ -15287,7 +15404,7 @@ Partial Public Class maincad
         Me.GroupBox68.Controls.Add(Me.Label300)
         Me.GroupBox68.Controls.Add(Me.Label305)
         Me.GroupBox68.Controls.Add(Me.Text地耐力階高１階)
-        Me.GroupBox68.Location = New System.Drawing.Point(3, 2394)
+        Me.GroupBox68.Location = New System.Drawing.Point(3, 838)
         Me.GroupBox68.Name = "GroupBox68"
         Me.GroupBox68.Size = New System.Drawing.Size(342, 71)
         Me.GroupBox68.Text = "GroupBox68"
@@ -15348,6 +15465,7 @@ Partial Public Class maincad
         Me.Panel印刷.Size = New System.Drawing.Size(146, 30)
         Me.Panel印刷.AutoScroll = True
         Me.Panel印刷.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Panel印刷.Visible = False
         '
         'Numeric部数
         '
@@ -15368,7 +15486,7 @@ Partial Public Class maincad
         Me.GroupBox103.Controls.Add(Me.Radio単頁印刷)
         Me.GroupBox103.Controls.Add(Me.RadioＡ３版印刷)
         Me.GroupBox103.Controls.Add(Me.Radio連続印刷)
-        Me.GroupBox103.Location = New System.Drawing.Point(351, 2394)
+        Me.GroupBox103.Location = New System.Drawing.Point(3, 1961)
         Me.GroupBox103.Name = "GroupBox103"
         Me.GroupBox103.Size = New System.Drawing.Size(246, 43)
         Me.GroupBox103.Text = "GroupBox103"
@@ -15420,7 +15538,7 @@ Partial Public Class maincad
         Me.GroupBox69.Controls.Add(Me.Button地耐力登録4)
         Me.GroupBox69.Controls.Add(Me.Button地耐力登録9)
         Me.GroupBox69.Controls.Add(Me.Button地耐力登録8)
-        Me.GroupBox69.Location = New System.Drawing.Point(3, 2471)
+        Me.GroupBox69.Location = New System.Drawing.Point(255, 1961)
         Me.GroupBox69.Name = "GroupBox69"
         Me.GroupBox69.Size = New System.Drawing.Size(388, 390)
         Me.GroupBox69.Text = "GroupBox69"
@@ -15772,7 +15890,7 @@ Partial Public Class maincad
         Me.Group風圧力係数.Controls.Add(Me.Label308)
         Me.Group風圧力係数.Controls.Add(Me.Label307)
         Me.Group風圧力係数.Controls.Add(Me.Label風圧力係数２階)
-        Me.Group風圧力係数.Location = New System.Drawing.Point(3, 284)
+        Me.Group風圧力係数.Location = New System.Drawing.Point(3, 2357)
         Me.Group風圧力係数.Name = "Group風圧力係数"
         Me.Group風圧力係数.Size = New System.Drawing.Size(332, 39)
         Me.Group風圧力係数.Text = "風圧力係数"
@@ -15824,7 +15942,7 @@ Partial Public Class maincad
         Me.Group壁仕様.Controls.Add(Me.Label309)
         Me.Group壁仕様.Controls.Add(Me.Label306)
         Me.Group壁仕様.Controls.Add(Me.Button床区画表示)
-        Me.Group壁仕様.Location = New System.Drawing.Point(399, 928)
+        Me.Group壁仕様.Location = New System.Drawing.Point(399, 180)
         Me.Group壁仕様.Name = "Group壁仕様"
         Me.Group壁仕様.Size = New System.Drawing.Size(367, 101)
         Me.Group壁仕様.Text = "壁仕様"
@@ -16086,13 +16204,15 @@ Partial Public Class maincad
         Me.ListBox8.Name = "ListBox8"
         Me.ListBox8.Size = New System.Drawing.Size(430, 160)
         Me.ListBox8.ItemHeight = 12
+        Me.ListBox8.Visible = False
         '
         'RadioButton境界線
         '
-        Me.RadioButton境界線.Location = New System.Drawing.Point(276, 129)
+        Me.RadioButton境界線.Location = New System.Drawing.Point(27, 769)
         Me.RadioButton境界線.Name = "RadioButton境界線"
-        Me.RadioButton境界線.AutoSize = True
-        Me.RadioButton境界線.Size = New System.Drawing.Size(56, 16)
+        Me.RadioButton境界線.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton境界線.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton境界線.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton境界線.Text = "境界線"
         Me.RadioButton境界線.Tag = "125"
         '
@@ -16115,16 +16235,12 @@ Partial Public Class maincad
         '
         'Panel制震太陽
         '
-        Me.Panel制震太陽.Controls.Add(Me.Label335)
-        Me.Panel制震太陽.Controls.Add(Me.Label壁仕倍率計)
-        Me.Panel制震太陽.Controls.Add(Me.Label333)
-        Me.Panel制震太陽.Controls.Add(Me.List告示壁倍率)
         Me.Panel制震太陽.Controls.Add(Me.Group計算方法)
         Me.Panel制震太陽.Controls.Add(Me.Group太陽光Ｐ面積係数)
         Me.Panel制震太陽.Controls.Add(Me.Group制震金具)
         Me.Panel制震太陽.Location = New System.Drawing.Point(3, 3)
         Me.Panel制震太陽.Name = "Panel制震太陽"
-        Me.Panel制震太陽.Size = New System.Drawing.Size(715, 319)
+        Me.Panel制震太陽.Size = New System.Drawing.Size(715, 274)
         Me.Panel制震太陽.AutoScroll = True
         '
         'ＤＸＦ出力当階ToolStripMenuItem
@@ -16139,7 +16255,7 @@ Partial Public Class maincad
         '
         'Label335
         '
-        Me.Label335.Location = New System.Drawing.Point(3, 3)
+        Me.Label335.Location = New System.Drawing.Point(477, 32)
         Me.Label335.Name = "Label335"
         Me.Label335.AutoSize = True
         Me.Label335.Size = New System.Drawing.Size(60, 12)
@@ -16147,7 +16263,7 @@ Partial Public Class maincad
         '
         'Label壁仕倍率計
         '
-        Me.Label壁仕倍率計.Location = New System.Drawing.Point(69, 3)
+        Me.Label壁仕倍率計.Location = New System.Drawing.Point(543, 32)
         Me.Label壁仕倍率計.Name = "Label壁仕倍率計"
         Me.Label壁仕倍率計.AutoSize = True
         Me.Label壁仕倍率計.Size = New System.Drawing.Size(64, 12)
@@ -16155,7 +16271,7 @@ Partial Public Class maincad
         '
         'Label333
         '
-        Me.Label333.Location = New System.Drawing.Point(139, 3)
+        Me.Label333.Location = New System.Drawing.Point(613, 32)
         Me.Label333.Name = "Label333"
         Me.Label333.AutoSize = True
         Me.Label333.Size = New System.Drawing.Size(60, 12)
@@ -16163,7 +16279,7 @@ Partial Public Class maincad
         '
         'List告示壁倍率
         '
-        Me.List告示壁倍率.Location = New System.Drawing.Point(205, 3)
+        Me.List告示壁倍率.Location = New System.Drawing.Point(679, 32)
         Me.List告示壁倍率.Name = "List告示壁倍率"
         Me.List告示壁倍率.Size = New System.Drawing.Size(120, 88)
         Me.List告示壁倍率.ItemHeight = 12
@@ -16173,16 +16289,10 @@ Partial Public Class maincad
         Me.Group小屋太陽Ｐ.Controls.Add(Me.Radio太陽Ｐ)
         Me.Group小屋太陽Ｐ.Controls.Add(Me.Radio小屋裏)
         Me.Group小屋太陽Ｐ.Controls.Add(Me.Radio両方)
-        Me.Group小屋太陽Ｐ.Controls.Add(Me.LabelＮ値倍率計)
-        Me.Group小屋太陽Ｐ.Controls.Add(Me.Label336)
-        Me.Group小屋太陽Ｐ.Controls.Add(Me.TextＮ値倍率３)
-        Me.Group小屋太陽Ｐ.Controls.Add(Me.TextＮ値倍率２)
-        Me.Group小屋太陽Ｐ.Controls.Add(Me.TextＮ値倍率１)
-        Me.Group小屋太陽Ｐ.Controls.Add(Me.CheckＮ値用倍率)
         Me.Group小屋太陽Ｐ.Controls.Add(Me.Button水平構面床倍率一覧)
-        Me.Group小屋太陽Ｐ.Location = New System.Drawing.Point(397, 2471)
+        Me.Group小屋太陽Ｐ.Location = New System.Drawing.Point(341, 2357)
         Me.Group小屋太陽Ｐ.Name = "Group小屋太陽Ｐ"
-        Me.Group小屋太陽Ｐ.Size = New System.Drawing.Size(388, 75)
+        Me.Group小屋太陽Ｐ.Size = New System.Drawing.Size(316, 50)
         Me.Group小屋太陽Ｐ.Text = "小屋太陽Ｐ"
         '
         'Radio太陽Ｐ
@@ -16214,7 +16324,7 @@ Partial Public Class maincad
         '
         'LabelＮ値倍率計
         '
-        Me.LabelＮ値倍率計.Location = New System.Drawing.Point(180, 19)
+        Me.LabelＮ値倍率計.Location = New System.Drawing.Point(3, 131)
         Me.LabelＮ値倍率計.Name = "LabelＮ値倍率計"
         Me.LabelＮ値倍率計.AutoSize = True
         Me.LabelＮ値倍率計.Size = New System.Drawing.Size(64, 12)
@@ -16222,7 +16332,7 @@ Partial Public Class maincad
         '
         'Label336
         '
-        Me.Label336.Location = New System.Drawing.Point(250, 19)
+        Me.Label336.Location = New System.Drawing.Point(73, 131)
         Me.Label336.Name = "Label336"
         Me.Label336.AutoSize = True
         Me.Label336.Size = New System.Drawing.Size(60, 12)
@@ -16230,25 +16340,25 @@ Partial Public Class maincad
         '
         'TextＮ値倍率３
         '
-        Me.TextＮ値倍率３.Location = New System.Drawing.Point(316, 19)
+        Me.TextＮ値倍率３.Location = New System.Drawing.Point(139, 131)
         Me.TextＮ値倍率３.Name = "TextＮ値倍率３"
         Me.TextＮ値倍率３.Size = New System.Drawing.Size(60, 19)
         '
         'TextＮ値倍率２
         '
-        Me.TextＮ値倍率２.Location = New System.Drawing.Point(6, 44)
+        Me.TextＮ値倍率２.Location = New System.Drawing.Point(205, 131)
         Me.TextＮ値倍率２.Name = "TextＮ値倍率２"
         Me.TextＮ値倍率２.Size = New System.Drawing.Size(60, 19)
         '
         'TextＮ値倍率１
         '
-        Me.TextＮ値倍率１.Location = New System.Drawing.Point(72, 44)
+        Me.TextＮ値倍率１.Location = New System.Drawing.Point(271, 131)
         Me.TextＮ値倍率１.Name = "TextＮ値倍率１"
         Me.TextＮ値倍率１.Size = New System.Drawing.Size(60, 19)
         '
         'CheckＮ値用倍率
         '
-        Me.CheckＮ値用倍率.Location = New System.Drawing.Point(138, 44)
+        Me.CheckＮ値用倍率.Location = New System.Drawing.Point(337, 131)
         Me.CheckＮ値用倍率.Name = "CheckＮ値用倍率"
         Me.CheckＮ値用倍率.AutoSize = True
         Me.CheckＮ値用倍率.Size = New System.Drawing.Size(80, 16)
@@ -16349,7 +16459,7 @@ Partial Public Class maincad
         '
         'Button水平構面床倍率一覧
         '
-        Me.Button水平構面床倍率一覧.Location = New System.Drawing.Point(224, 44)
+        Me.Button水平構面床倍率一覧.Location = New System.Drawing.Point(180, 19)
         Me.Button水平構面床倍率一覧.Name = "Button水平構面床倍率一覧"
         Me.Button水平構面床倍率一覧.Size = New System.Drawing.Size(124, 23)
         Me.Button水平構面床倍率一覧.Text = "水平構面床倍率一覧"
@@ -16369,7 +16479,7 @@ Partial Public Class maincad
         Me.Group計算方法.Controls.Add(Me.Radio計算方法21)
         Me.Group計算方法.Controls.Add(Me.Radio計算方法12)
         Me.Group計算方法.Controls.Add(Me.Radio計算方法11)
-        Me.Group計算方法.Location = New System.Drawing.Point(331, 3)
+        Me.Group計算方法.Location = New System.Drawing.Point(3, 3)
         Me.Group計算方法.Name = "Group計算方法"
         Me.Group計算方法.Size = New System.Drawing.Size(276, 43)
         Me.Group計算方法.Text = "計算方法"
@@ -16416,7 +16526,7 @@ Partial Public Class maincad
         Me.Group多雪区域.Controls.Add(Me.Textバル地震時重量2)
         Me.Group多雪区域.Controls.Add(Me.Textバル地震時積載2)
         Me.Group多雪区域.Controls.Add(Me.Text床地震時積載荷重2)
-        Me.Group多雪区域.Location = New System.Drawing.Point(341, 284)
+        Me.Group多雪区域.Location = New System.Drawing.Point(351, 838)
         Me.Group多雪区域.Name = "Group多雪区域"
         Me.Group多雪区域.Size = New System.Drawing.Size(354, 125)
         Me.Group多雪区域.Text = "多雪区域"
@@ -16537,13 +16647,12 @@ Partial Public Class maincad
         '
         'Panel必要壁量
         '
-        Me.Panel必要壁量.Controls.Add(Me.GroupBox128)
         Me.Panel必要壁量.Controls.Add(Me.Group層せん断力1)
         Me.Panel必要壁量.Controls.Add(Me.Group層せん断力3)
         Me.Panel必要壁量.Controls.Add(Me.Group層せん断力2)
         Me.Panel必要壁量.Location = New System.Drawing.Point(3, 3)
         Me.Panel必要壁量.Name = "Panel必要壁量"
-        Me.Panel必要壁量.Size = New System.Drawing.Size(793, 589)
+        Me.Panel必要壁量.Size = New System.Drawing.Size(793, 407)
         Me.Panel必要壁量.AutoScroll = True
         '
         'Group層せん断力1
@@ -16575,7 +16684,7 @@ Partial Public Class maincad
         Me.Group層せん断力1.Controls.Add(Me.LabelＱR層)
         Me.Group層せん断力1.Controls.Add(Me.Label364)
         Me.Group層せん断力1.Controls.Add(Me.Label小計重量R層)
-        Me.Group層せん断力1.Location = New System.Drawing.Point(3, 185)
+        Me.Group層せん断力1.Location = New System.Drawing.Point(3, 3)
         Me.Group層せん断力1.Name = "Group層せん断力1"
         Me.Group層せん断力1.Size = New System.Drawing.Size(745, 86)
         Me.Group層せん断力1.Text = "層せん断力1"
@@ -16828,7 +16937,7 @@ Partial Public Class maincad
         Me.Group層せん断力3.Controls.Add(Me.Label太陽Ｐ重量3層)
         Me.Group層せん断力3.Controls.Add(Me.Label屋根重量3層)
         Me.Group層せん断力3.Controls.Add(Me.Label436)
-        Me.Group層せん断力3.Location = New System.Drawing.Point(3, 277)
+        Me.Group層せん断力3.Location = New System.Drawing.Point(3, 95)
         Me.Group層せん断力3.Name = "Group層せん断力3"
         Me.Group層せん断力3.Size = New System.Drawing.Size(781, 75)
         Me.Group層せん断力3.Text = "層せん断力3"
@@ -17168,7 +17277,7 @@ Partial Public Class maincad
         Me.Group層せん断力2.Controls.Add(Me.Label371)
         Me.Group層せん断力2.Controls.Add(Me.Label367)
         Me.Group層せん断力2.Controls.Add(Me.Label363)
-        Me.Group層せん断力2.Location = New System.Drawing.Point(3, 358)
+        Me.Group層せん断力2.Location = New System.Drawing.Point(3, 176)
         Me.Group層せん断力2.Name = "Group層せん断力2"
         Me.Group層せん断力2.Size = New System.Drawing.Size(781, 223)
         Me.Group層せん断力2.Text = "層せん断力2"
@@ -17847,7 +17956,7 @@ Partial Public Class maincad
         Me.Group建物重量算出諸元.Controls.Add(Me.Label395)
         Me.Group建物重量算出諸元.Controls.Add(Me.Label394)
         Me.Group建物重量算出諸元.Controls.Add(Me.Label393)
-        Me.Group建物重量算出諸元.Location = New System.Drawing.Point(3, 2867)
+        Me.Group建物重量算出諸元.Location = New System.Drawing.Point(3, 2413)
         Me.Group建物重量算出諸元.Name = "Group建物重量算出諸元"
         Me.Group建物重量算出諸元.Size = New System.Drawing.Size(342, 107)
         Me.Group建物重量算出諸元.Text = "建物重量算出諸元"
@@ -17990,7 +18099,6 @@ Partial Public Class maincad
         Me.Group太陽光Ｐ面積係数.Controls.Add(Me.Radio太陽光Ｐ非常に重い建物)
         Me.Group太陽光Ｐ面積係数.Controls.Add(Me.Radio太陽光Ｐ重い建物)
         Me.Group太陽光Ｐ面積係数.Controls.Add(Me.Radio太陽光Ｐ軽い建物)
-        Me.Group太陽光Ｐ面積係数.Controls.Add(Me.ShapeContainer7)
         Me.Group太陽光Ｐ面積係数.Controls.Add(Me.Radio太陽光Ｐ非常重い建物)
         Me.Group太陽光Ｐ面積係数.Controls.Add(Me.Button太陽光Ｐ面積係数)
         Me.Group太陽光Ｐ面積係数.Controls.Add(Me.Button準耐力壁耐力変更)
@@ -18005,7 +18113,7 @@ Partial Public Class maincad
         Me.Group太陽光Ｐ面積係数.Controls.Add(Me.LabelＡf2層)
         Me.Group太陽光Ｐ面積係数.Controls.Add(Me.LabelＡfR層)
         Me.Group太陽光Ｐ面積係数.Controls.Add(Me.ShapeContainer7)
-        Me.Group太陽光Ｐ面積係数.Location = New System.Drawing.Point(3, 97)
+        Me.Group太陽光Ｐ面積係数.Location = New System.Drawing.Point(3, 52)
         Me.Group太陽光Ｐ面積係数.Name = "Group太陽光Ｐ面積係数"
         Me.Group太陽光Ｐ面積係数.Size = New System.Drawing.Size(703, 104)
         Me.Group太陽光Ｐ面積係数.Text = "太陽光Ｐ面積係数"
@@ -18222,10 +18330,11 @@ Partial Public Class maincad
         '
         'RadioButton等分割
         '
-        Me.RadioButton等分割.Location = New System.Drawing.Point(338, 129)
+        Me.RadioButton等分割.Location = New System.Drawing.Point(4, 792)
         Me.RadioButton等分割.Name = "RadioButton等分割"
-        Me.RadioButton等分割.AutoSize = True
-        Me.RadioButton等分割.Size = New System.Drawing.Size(56, 16)
+        Me.RadioButton等分割.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton等分割.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton等分割.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton等分割.Text = "等分割"
         Me.RadioButton等分割.Tag = "126"
         '
@@ -18243,7 +18352,7 @@ Partial Public Class maincad
         Me.Group制震金具.Controls.Add(Me.Text制震金具名)
         Me.Group制震金具.Controls.Add(Me.Check制震使用)
         Me.Group制震金具.Controls.Add(Me.ButtonＤＸＦ図面削除)
-        Me.Group制震金具.Location = New System.Drawing.Point(3, 207)
+        Me.Group制震金具.Location = New System.Drawing.Point(3, 162)
         Me.Group制震金具.Name = "Group制震金具"
         Me.Group制震金具.Size = New System.Drawing.Size(366, 104)
         Me.Group制震金具.Text = "制震金具"
@@ -18371,6 +18480,7 @@ Partial Public Class maincad
         Me.Panel柱負担.Size = New System.Drawing.Size(285, 27)
         Me.Panel柱負担.AutoScroll = True
         Me.Panel柱負担.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Panel柱負担.Visible = False
         '
         'Radio柱負担分割3
         '
@@ -18421,6 +18531,7 @@ Partial Public Class maincad
         Me.Panel分割梁編集.Size = New System.Drawing.Size(169, 34)
         Me.Panel分割梁編集.AutoScroll = True
         Me.Panel分割梁編集.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Panel分割梁編集.Visible = False
         '
         'Button分割角連結
         '
@@ -18449,7 +18560,6 @@ Partial Public Class maincad
         Me.Panel梁種類.Controls.Add(Me.Label466)
         Me.Panel梁種類.Controls.Add(Me.Button地耐力壁重量クリア)
         Me.Panel梁種類.Controls.Add(Me.Label469)
-        Me.Panel梁種類.Controls.Add(Me.Check高壁倍率)
         Me.Panel梁種類.Controls.Add(Me.Label早見表要素4)
         Me.Panel梁種類.Controls.Add(Me.Check未計算)
         Me.Panel梁種類.Location = New System.Drawing.Point(60, 70)
@@ -18457,6 +18567,7 @@ Partial Public Class maincad
         Me.Panel梁種類.Size = New System.Drawing.Size(764, 56)
         Me.Panel梁種類.AutoScroll = True
         Me.Panel梁種類.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Panel梁種類.Visible = False
         '
         'Radio大梁
         '
@@ -18543,7 +18654,7 @@ Partial Public Class maincad
         '
         'Check高壁倍率
         '
-        Me.Check高壁倍率.Location = New System.Drawing.Point(3, 32)
+        Me.Check高壁倍率.Location = New System.Drawing.Point(423, 131)
         Me.Check高壁倍率.Name = "Check高壁倍率"
         Me.Check高壁倍率.AutoSize = True
         Me.Check高壁倍率.Size = New System.Drawing.Size(68, 16)
@@ -18551,7 +18662,7 @@ Partial Public Class maincad
         '
         'Label早見表要素4
         '
-        Me.Label早見表要素4.Location = New System.Drawing.Point(77, 32)
+        Me.Label早見表要素4.Location = New System.Drawing.Point(3, 32)
         Me.Label早見表要素4.Name = "Label早見表要素4"
         Me.Label早見表要素4.AutoSize = True
         Me.Label早見表要素4.Size = New System.Drawing.Size(71, 12)
@@ -18559,7 +18670,7 @@ Partial Public Class maincad
         '
         'Check未計算
         '
-        Me.Check未計算.Location = New System.Drawing.Point(154, 32)
+        Me.Check未計算.Location = New System.Drawing.Point(80, 32)
         Me.Check未計算.Name = "Check未計算"
         Me.Check未計算.AutoSize = True
         Me.Check未計算.Size = New System.Drawing.Size(56, 16)
@@ -18583,6 +18694,7 @@ Partial Public Class maincad
         Me.Panel床選択.Size = New System.Drawing.Size(780, 30)
         Me.Panel床選択.AutoScroll = True
         Me.Panel床選択.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Panel床選択.Visible = False
         '
         'Radio単選択
         '
@@ -18680,7 +18792,7 @@ Partial Public Class maincad
         Me.GroupBox83.Controls.Add(Me.Radio建物重量1)
         Me.GroupBox83.Controls.Add(Me.Radio建物重量4)
         Me.GroupBox83.Controls.Add(Me.Radio建物重量3)
-        Me.GroupBox83.Location = New System.Drawing.Point(69, 561)
+        Me.GroupBox83.Location = New System.Drawing.Point(351, 2413)
         Me.GroupBox83.Name = "GroupBox83"
         Me.GroupBox83.Size = New System.Drawing.Size(336, 65)
         Me.GroupBox83.Text = "GroupBox83"
@@ -18703,13 +18815,7 @@ Partial Public Class maincad
         '
         'Panel簡易建物重量
         '
-        Me.Panel簡易建物重量.Controls.Add(Me.GroupBox20)
-        Me.Panel簡易建物重量.Controls.Add(Me.GroupBox19)
-        Me.Panel簡易建物重量.Controls.Add(Me.Panel簡易見付面積)
-        Me.Panel簡易建物重量.Controls.Add(Me.GroupBox13)
-        Me.Panel簡易建物重量.Controls.Add(Me.GroupBox45)
         Me.Panel簡易建物重量.Controls.Add(Me.Groupベタ基礎概算必要地耐力)
-        Me.Panel簡易建物重量.Controls.Add(Me.GroupBox83)
         Me.Panel簡易建物重量.Controls.Add(Me.Text簡Ｒ積雪荷重)
         Me.Panel簡易建物重量.Controls.Add(Me.Label488)
         Me.Panel簡易建物重量.Controls.Add(Me.Label490)
@@ -18718,9 +18824,7 @@ Partial Public Class maincad
         Me.Panel簡易建物重量.Controls.Add(Me.Group簡２壁)
         Me.Panel簡易建物重量.Controls.Add(Me.Group簡Ｒ階屋根)
         Me.Panel簡易建物重量.Controls.Add(Me.Group概算必要地耐力)
-        Me.Panel簡易建物重量.Controls.Add(Me.GroupBox93)
         Me.Panel簡易建物重量.Controls.Add(Me.GroupBox95)
-        Me.Panel簡易建物重量.Controls.Add(Me.GroupBox96)
         Me.Panel簡易建物重量.Controls.Add(Me.GroupBox97)
         Me.Panel簡易建物重量.Controls.Add(Me.Group簡ベタ基礎)
         Me.Panel簡易建物重量.Controls.Add(Me.Group簡１床)
@@ -18733,9 +18837,10 @@ Partial Public Class maincad
         Me.Panel簡易建物重量.Controls.Add(Me.Group柱負担3)
         Me.Panel簡易建物重量.Controls.Add(Me.Group柱負担2)
         Me.Panel簡易建物重量.Controls.Add(Me.Group柱負担1)
+        Me.Panel簡易建物重量.Controls.Add(Me.Group柱負担入力２階)
+        Me.Panel簡易建物重量.Controls.Add(Me.Group柱負担入力１階)
         Me.Panel簡易建物重量.Controls.Add(Me.GroupBox77)
         Me.Panel簡易建物重量.Controls.Add(Me.GroupBox76)
-        Me.Panel簡易建物重量.Controls.Add(Me.GroupBox75)
         Me.Panel簡易建物重量.Controls.Add(Me.GroupBox81)
         Me.Panel簡易建物重量.Controls.Add(Me.GroupBox80)
         Me.Panel簡易建物重量.Controls.Add(Me.GroupBox79)
@@ -18764,7 +18869,6 @@ Partial Public Class maincad
         Me.Panel簡易建物重量.Controls.Add(Me.Group２階床物置)
         Me.Panel簡易建物重量.Controls.Add(Me.Group詳細柱負担1)
         Me.Panel簡易建物重量.Controls.Add(Me.GroupBox125)
-        Me.Panel簡易建物重量.Controls.Add(Me.GroupBox113)
         Me.Panel簡易建物重量.Controls.Add(Me.GroupBox114)
         Me.Panel簡易建物重量.Controls.Add(Me.Group簡易建物軒勾配)
         Me.Panel簡易建物重量.Controls.Add(Me.GroupBox92)
@@ -18772,18 +18876,18 @@ Partial Public Class maincad
         Me.Panel簡易建物重量.Controls.Add(Me.GroupBox121)
         Me.Panel簡易建物重量.Location = New System.Drawing.Point(3, 3)
         Me.Panel簡易建物重量.Name = "Panel簡易建物重量"
-        Me.Panel簡易建物重量.Size = New System.Drawing.Size(804, 5638)
+        Me.Panel簡易建物重量.Size = New System.Drawing.Size(804, 4869)
         Me.Panel簡易建物重量.AutoScroll = True
         '
         'Text簡Ｒ積雪荷重
         '
-        Me.Text簡Ｒ積雪荷重.Location = New System.Drawing.Point(411, 561)
+        Me.Text簡Ｒ積雪荷重.Location = New System.Drawing.Point(69, 3)
         Me.Text簡Ｒ積雪荷重.Name = "Text簡Ｒ積雪荷重"
         Me.Text簡Ｒ積雪荷重.Size = New System.Drawing.Size(60, 19)
         '
         'Label488
         '
-        Me.Label488.Location = New System.Drawing.Point(477, 561)
+        Me.Label488.Location = New System.Drawing.Point(135, 3)
         Me.Label488.Name = "Label488"
         Me.Label488.AutoSize = True
         Me.Label488.Size = New System.Drawing.Size(60, 12)
@@ -18791,7 +18895,7 @@ Partial Public Class maincad
         '
         'Label490
         '
-        Me.Label490.Location = New System.Drawing.Point(543, 561)
+        Me.Label490.Location = New System.Drawing.Point(201, 3)
         Me.Label490.Name = "Label490"
         Me.Label490.AutoSize = True
         Me.Label490.Size = New System.Drawing.Size(60, 12)
@@ -18799,7 +18903,7 @@ Partial Public Class maincad
         '
         'Text簡Ｒ積雪量
         '
-        Me.Text簡Ｒ積雪量.Location = New System.Drawing.Point(609, 561)
+        Me.Text簡Ｒ積雪量.Location = New System.Drawing.Point(267, 3)
         Me.Text簡Ｒ積雪量.Name = "Text簡Ｒ積雪量"
         Me.Text簡Ｒ積雪量.Size = New System.Drawing.Size(60, 19)
         '
@@ -18814,7 +18918,7 @@ Partial Public Class maincad
         Me.Group簡２床.Controls.Add(Me.Label485)
         Me.Group簡２床.Controls.Add(Me.Label486)
         Me.Group簡２床.Controls.Add(Me.Text簡２床荷重)
-        Me.Group簡２床.Location = New System.Drawing.Point(3, 632)
+        Me.Group簡２床.Location = New System.Drawing.Point(333, 3)
         Me.Group簡２床.Name = "Group簡２床"
         Me.Group簡２床.Size = New System.Drawing.Size(342, 71)
         Me.Group簡２床.Text = "簡２床"
@@ -18898,7 +19002,7 @@ Partial Public Class maincad
         Me.Group簡２壁.Controls.Add(Me.Radio簡２階外壁3)
         Me.Group簡２壁.Controls.Add(Me.Radio簡２階外壁2)
         Me.Group簡２壁.Controls.Add(Me.Radio簡２階外壁1)
-        Me.Group簡２壁.Location = New System.Drawing.Point(351, 632)
+        Me.Group簡２壁.Location = New System.Drawing.Point(3, 80)
         Me.Group簡２壁.Name = "Group簡２壁"
         Me.Group簡２壁.Size = New System.Drawing.Size(342, 118)
         Me.Group簡２壁.Text = "簡２壁"
@@ -19048,7 +19152,7 @@ Partial Public Class maincad
         Me.Group簡Ｒ階屋根.Controls.Add(Me.Label504)
         Me.Group簡Ｒ階屋根.Controls.Add(Me.Text簡Ｒ屋根面積)
         Me.Group簡Ｒ階屋根.Controls.Add(Me.Label487)
-        Me.Group簡Ｒ階屋根.Location = New System.Drawing.Point(3, 756)
+        Me.Group簡Ｒ階屋根.Location = New System.Drawing.Point(3, 204)
         Me.Group簡Ｒ階屋根.Name = "Group簡Ｒ階屋根"
         Me.Group簡Ｒ階屋根.Size = New System.Drawing.Size(779, 121)
         Me.Group簡Ｒ階屋根.Text = "簡Ｒ階屋根"
@@ -19297,7 +19401,7 @@ Partial Public Class maincad
         '
         'Group概算必要地耐力
         '
-        Me.Group概算必要地耐力.Location = New System.Drawing.Point(3, 883)
+        Me.Group概算必要地耐力.Location = New System.Drawing.Point(3, 331)
         Me.Group概算必要地耐力.Name = "Group概算必要地耐力"
         Me.Group概算必要地耐力.Size = New System.Drawing.Size(60, 40)
         Me.Group概算必要地耐力.Text = "概算必要地耐力"
@@ -19311,7 +19415,7 @@ Partial Public Class maincad
         Me.GroupBox93.Controls.Add(Me.Label570)
         Me.GroupBox93.Controls.Add(Me.Label571)
         Me.GroupBox93.Controls.Add(Me.Text簡地耐力階高１階)
-        Me.GroupBox93.Location = New System.Drawing.Point(69, 883)
+        Me.GroupBox93.Location = New System.Drawing.Point(3, 969)
         Me.GroupBox93.Name = "GroupBox93"
         Me.GroupBox93.Size = New System.Drawing.Size(367, 75)
         Me.GroupBox93.Text = "GroupBox93"
@@ -19377,7 +19481,7 @@ Partial Public Class maincad
         Me.GroupBox95.Controls.Add(Me.Label580)
         Me.GroupBox95.Controls.Add(Me.Label581)
         Me.GroupBox95.Controls.Add(Me.Text簡地耐力平家)
-        Me.GroupBox95.Location = New System.Drawing.Point(3, 964)
+        Me.GroupBox95.Location = New System.Drawing.Point(69, 331)
         Me.GroupBox95.Name = "GroupBox95"
         Me.GroupBox95.Size = New System.Drawing.Size(370, 75)
         Me.GroupBox95.Text = "GroupBox95"
@@ -19452,7 +19556,7 @@ Partial Public Class maincad
         Me.GroupBox96.Controls.Add(Me.Label583)
         Me.GroupBox96.Controls.Add(Me.Label584)
         Me.GroupBox96.Controls.Add(Me.Text簡地耐力床面1)
-        Me.GroupBox96.Location = New System.Drawing.Point(379, 964)
+        Me.GroupBox96.Location = New System.Drawing.Point(337, 668)
         Me.GroupBox96.Name = "GroupBox96"
         Me.GroupBox96.Size = New System.Drawing.Size(340, 75)
         Me.GroupBox96.Text = "GroupBox96"
@@ -19505,7 +19609,7 @@ Partial Public Class maincad
         Me.GroupBox97.Controls.Add(Me.Label589)
         Me.GroupBox97.Controls.Add(Me.Label590)
         Me.GroupBox97.Controls.Add(Me.Text簡地耐力重量1)
-        Me.GroupBox97.Location = New System.Drawing.Point(3, 1045)
+        Me.GroupBox97.Location = New System.Drawing.Point(445, 331)
         Me.GroupBox97.Name = "GroupBox97"
         Me.GroupBox97.Size = New System.Drawing.Size(342, 100)
         Me.GroupBox97.Text = "GroupBox97"
@@ -19616,7 +19720,7 @@ Partial Public Class maincad
         Me.Group簡ベタ基礎.Controls.Add(Me.Text簡ベタ基礎外立重)
         Me.Group簡ベタ基礎.Controls.Add(Me.Label565)
         Me.Group簡ベタ基礎.Controls.Add(Me.Label566)
-        Me.Group簡ベタ基礎.Location = New System.Drawing.Point(3, 1151)
+        Me.Group簡ベタ基礎.Location = New System.Drawing.Point(3, 437)
         Me.Group簡ベタ基礎.Name = "Group簡ベタ基礎"
         Me.Group簡ベタ基礎.Size = New System.Drawing.Size(785, 104)
         Me.Group簡ベタ基礎.Text = "簡ベタ基礎"
@@ -19823,7 +19927,7 @@ Partial Public Class maincad
         Me.Group簡１床.Controls.Add(Me.Label554)
         Me.Group簡１床.Controls.Add(Me.Label555)
         Me.Group簡１床.Controls.Add(Me.Text簡１床荷重)
-        Me.Group簡１床.Location = New System.Drawing.Point(3, 1261)
+        Me.Group簡１床.Location = New System.Drawing.Point(3, 547)
         Me.Group簡１床.Name = "Group簡１床"
         Me.Group簡１床.Size = New System.Drawing.Size(374, 96)
         Me.Group簡１床.Text = "簡１床"
@@ -19949,7 +20053,7 @@ Partial Public Class maincad
         Me.Group簡１壁.Controls.Add(Me.Radio簡１階外壁3)
         Me.Group簡１壁.Controls.Add(Me.Radio簡１階外壁2)
         Me.Group簡１壁.Controls.Add(Me.Radio簡１階外壁1)
-        Me.Group簡１壁.Location = New System.Drawing.Point(383, 1261)
+        Me.Group簡１壁.Location = New System.Drawing.Point(383, 547)
         Me.Group簡１壁.Name = "Group簡１壁"
         Me.Group簡１壁.Size = New System.Drawing.Size(346, 140)
         Me.Group簡１壁.Text = "簡１壁"
@@ -20128,7 +20232,7 @@ Partial Public Class maincad
         Me.Group簡１屋根.Controls.Add(Me.Radio簡１階屋根3)
         Me.Group簡１屋根.Controls.Add(Me.Radio簡１階屋根2)
         Me.Group簡１屋根.Controls.Add(Me.Radio簡１階屋根1)
-        Me.Group簡１屋根.Location = New System.Drawing.Point(3, 1407)
+        Me.Group簡１屋根.Location = New System.Drawing.Point(3, 693)
         Me.Group簡１屋根.Name = "Group簡１屋根"
         Me.Group簡１屋根.Size = New System.Drawing.Size(754, 118)
         Me.Group簡１屋根.Text = "簡１屋根"
@@ -20394,8 +20498,6 @@ Partial Public Class maincad
         Me.Group簡２バ.Controls.Add(Me.Button簡ベタ基礎立上り長計算)
         Me.Group簡２バ.Controls.Add(Me.Check簡未計算)
         Me.Group簡２バ.Controls.Add(Me.Label491)
-        Me.Group簡２バ.Controls.Add(Me.ShapeContainer9)
-        Me.Group簡２バ.Controls.Add(Me.ShapeContainer8)
         Me.Group簡２バ.Controls.Add(Me.Text簡２バ積雪荷重2)
         Me.Group簡２バ.Controls.Add(Me.Text簡２バ積雪量)
         Me.Group簡２バ.Controls.Add(Me.Label496)
@@ -20421,7 +20523,7 @@ Partial Public Class maincad
         Me.Group簡２バ.Controls.Add(Me.Label509)
         Me.Group簡２バ.Controls.Add(Me.ShapeContainer9)
         Me.Group簡２バ.Controls.Add(Me.ShapeContainer8)
-        Me.Group簡２バ.Location = New System.Drawing.Point(3, 1531)
+        Me.Group簡２バ.Location = New System.Drawing.Point(3, 817)
         Me.Group簡２バ.Name = "Group簡２バ"
         Me.Group簡２バ.Size = New System.Drawing.Size(770, 172)
         Me.Group簡２バ.Text = "簡２バ"
@@ -20832,7 +20934,7 @@ Partial Public Class maincad
         Me.GroupBox84.Controls.Add(Me.Label512)
         Me.GroupBox84.Controls.Add(Me.Label早見表要素6)
         Me.GroupBox84.Controls.Add(Me.Label早見表要素5)
-        Me.GroupBox84.Location = New System.Drawing.Point(3, 1709)
+        Me.GroupBox84.Location = New System.Drawing.Point(3, 995)
         Me.GroupBox84.Name = "GroupBox84"
         Me.GroupBox84.Size = New System.Drawing.Size(232, 39)
         Me.GroupBox84.Text = "GroupBox84"
@@ -20863,28 +20965,28 @@ Partial Public Class maincad
         '
         'Group柱負担5
         '
-        Me.Group柱負担5.Location = New System.Drawing.Point(241, 1709)
+        Me.Group柱負担5.Location = New System.Drawing.Point(241, 995)
         Me.Group柱負担5.Name = "Group柱負担5"
         Me.Group柱負担5.Size = New System.Drawing.Size(60, 40)
         Me.Group柱負担5.Text = "柱負担5"
         '
         'Group柱負担4
         '
-        Me.Group柱負担4.Location = New System.Drawing.Point(307, 1709)
+        Me.Group柱負担4.Location = New System.Drawing.Point(307, 995)
         Me.Group柱負担4.Name = "Group柱負担4"
         Me.Group柱負担4.Size = New System.Drawing.Size(60, 40)
         Me.Group柱負担4.Text = "柱負担4"
         '
         'Group柱負担3
         '
-        Me.Group柱負担3.Location = New System.Drawing.Point(373, 1709)
+        Me.Group柱負担3.Location = New System.Drawing.Point(373, 995)
         Me.Group柱負担3.Name = "Group柱負担3"
         Me.Group柱負担3.Size = New System.Drawing.Size(60, 40)
         Me.Group柱負担3.Text = "柱負担3"
         '
         'Group柱負担2
         '
-        Me.Group柱負担2.Location = New System.Drawing.Point(439, 1709)
+        Me.Group柱負担2.Location = New System.Drawing.Point(439, 995)
         Me.Group柱負担2.Name = "Group柱負担2"
         Me.Group柱負担2.Size = New System.Drawing.Size(60, 40)
         Me.Group柱負担2.Text = "柱負担2"
@@ -20898,7 +21000,7 @@ Partial Public Class maincad
         Me.Group柱負担1.Controls.Add(Me.Label463)
         Me.Group柱負担1.Controls.Add(Me.Label462)
         Me.Group柱負担1.Controls.Add(Me.Label461)
-        Me.Group柱負担1.Location = New System.Drawing.Point(3, 1755)
+        Me.Group柱負担1.Location = New System.Drawing.Point(3, 1041)
         Me.Group柱負担1.Name = "Group柱負担1"
         Me.Group柱負担1.Size = New System.Drawing.Size(327, 68)
         Me.Group柱負担1.Text = "柱負担1"
@@ -20960,7 +21062,7 @@ Partial Public Class maincad
         Me.GroupBox73.Controls.Add(Me.Label柱負担壁断熱荷重２階)
         Me.GroupBox73.Controls.Add(Me.Label柱負担外壁荷重２階)
         Me.GroupBox73.Controls.Add(Me.Label460)
-        Me.GroupBox73.Location = New System.Drawing.Point(351, 2867)
+        Me.GroupBox73.Location = New System.Drawing.Point(3, 2526)
         Me.GroupBox73.Name = "GroupBox73"
         Me.GroupBox73.Size = New System.Drawing.Size(390, 57)
         Me.GroupBox73.Text = "GroupBox73"
@@ -21033,7 +21135,7 @@ Partial Public Class maincad
         Me.GroupBox51.Controls.Add(Me.Label321)
         Me.GroupBox51.Controls.Add(Me.Label320)
         Me.GroupBox51.Controls.Add(Me.Label319)
-        Me.GroupBox51.Location = New System.Drawing.Point(3, 2980)
+        Me.GroupBox51.Location = New System.Drawing.Point(3, 2589)
         Me.GroupBox51.Name = "GroupBox51"
         Me.GroupBox51.Size = New System.Drawing.Size(786, 116)
         Me.GroupBox51.Text = "GroupBox51"
@@ -21303,7 +21405,7 @@ Partial Public Class maincad
         Me.Group柱負担入力２階.Controls.Add(Me.Text柱負担せん断力)
         Me.Group柱負担入力２階.Controls.Add(Me.Text柱負担屋根荷重)
         Me.Group柱負担入力２階.Controls.Add(Me.Label314)
-        Me.Group柱負担入力２階.Location = New System.Drawing.Point(3, 3102)
+        Me.Group柱負担入力２階.Location = New System.Drawing.Point(336, 1041)
         Me.Group柱負担入力２階.Name = "Group柱負担入力２階"
         Me.Group柱負担入力２階.Size = New System.Drawing.Size(342, 71)
         Me.Group柱負担入力２階.Text = "柱負担入力２階"
@@ -21370,7 +21472,7 @@ Partial Public Class maincad
         Me.Group柱負担入力１階.Controls.Add(Me.Text柱負担太陽Ｐ荷重)
         Me.Group柱負担入力１階.Controls.Add(Me.Label447)
         Me.Group柱負担入力１階.Controls.Add(Me.Label448)
-        Me.Group柱負担入力１階.Location = New System.Drawing.Point(351, 3102)
+        Me.Group柱負担入力１階.Location = New System.Drawing.Point(3, 1118)
         Me.Group柱負担入力１階.Name = "Group柱負担入力１階"
         Me.Group柱負担入力１階.Size = New System.Drawing.Size(342, 89)
         Me.Group柱負担入力１階.Text = "柱負担入力１階"
@@ -21487,7 +21589,7 @@ Partial Public Class maincad
         Me.GroupBox74.Controls.Add(Me.Label柱負担２階床)
         Me.GroupBox74.Controls.Add(Me.Label柱負担２階壁)
         Me.GroupBox74.Controls.Add(Me.Button柱負担計算3)
-        Me.GroupBox74.Location = New System.Drawing.Point(3, 3197)
+        Me.GroupBox74.Location = New System.Drawing.Point(3, 2711)
         Me.GroupBox74.Name = "GroupBox74"
         Me.GroupBox74.Size = New System.Drawing.Size(789, 122)
         Me.GroupBox74.Text = "GroupBox74"
@@ -21739,7 +21841,7 @@ Partial Public Class maincad
         Me.GroupBox77.Controls.Add(Me.Label611)
         Me.GroupBox77.Controls.Add(Me.Text柱負担１階dcl)
         Me.GroupBox77.Controls.Add(Me.Text柱負担１階dc)
-        Me.GroupBox77.Location = New System.Drawing.Point(336, 1755)
+        Me.GroupBox77.Location = New System.Drawing.Point(351, 1118)
         Me.GroupBox77.Name = "GroupBox77"
         Me.GroupBox77.Size = New System.Drawing.Size(342, 96)
         Me.GroupBox77.Text = "GroupBox77"
@@ -21843,7 +21945,7 @@ Partial Public Class maincad
         Me.GroupBox76.Controls.Add(Me.Label柱負担１径１階l5270)
         Me.GroupBox76.Controls.Add(Me.Label608)
         Me.GroupBox76.Controls.Add(Me.Label609)
-        Me.GroupBox76.Location = New System.Drawing.Point(3, 1857)
+        Me.GroupBox76.Location = New System.Drawing.Point(3, 1220)
         Me.GroupBox76.Name = "GroupBox76"
         Me.GroupBox76.Size = New System.Drawing.Size(382, 129)
         Me.GroupBox76.Text = "GroupBox76"
@@ -22007,7 +22109,7 @@ Partial Public Class maincad
         Me.GroupBox75.Controls.Add(Me.Label530)
         Me.GroupBox75.Controls.Add(Me.Label458)
         Me.GroupBox75.Controls.Add(Me.Button柱負担計算4)
-        Me.GroupBox75.Location = New System.Drawing.Point(391, 1857)
+        Me.GroupBox75.Location = New System.Drawing.Point(376, 969)
         Me.GroupBox75.Name = "GroupBox75"
         Me.GroupBox75.Size = New System.Drawing.Size(390, 158)
         Me.GroupBox75.Text = "GroupBox75"
@@ -22204,7 +22306,7 @@ Partial Public Class maincad
         Me.GroupBox81.Controls.Add(Me.Label柱負担２径２階l52703)
         Me.GroupBox81.Controls.Add(Me.Label柱負担２径２階l52702)
         Me.GroupBox81.Controls.Add(Me.Label柱負担２径２階l52701)
-        Me.GroupBox81.Location = New System.Drawing.Point(3, 2021)
+        Me.GroupBox81.Location = New System.Drawing.Point(391, 1220)
         Me.GroupBox81.Name = "GroupBox81"
         Me.GroupBox81.Size = New System.Drawing.Size(342, 183)
         Me.GroupBox81.Text = "GroupBox81"
@@ -22418,7 +22520,7 @@ Partial Public Class maincad
         Me.GroupBox80.Controls.Add(Me.Label柱負担２径１階l52703)
         Me.GroupBox80.Controls.Add(Me.Label柱負担２径１階l52702)
         Me.GroupBox80.Controls.Add(Me.Label柱負担２径１階l52701)
-        Me.GroupBox80.Location = New System.Drawing.Point(351, 2021)
+        Me.GroupBox80.Location = New System.Drawing.Point(3, 1409)
         Me.GroupBox80.Name = "GroupBox80"
         Me.GroupBox80.Size = New System.Drawing.Size(342, 183)
         Me.GroupBox80.Text = "GroupBox80"
@@ -22632,7 +22734,7 @@ Partial Public Class maincad
         Me.GroupBox79.Controls.Add(Me.Label622)
         Me.GroupBox79.Controls.Add(Me.Label623)
         Me.GroupBox79.Controls.Add(Me.Label624)
-        Me.GroupBox79.Location = New System.Drawing.Point(3, 2210)
+        Me.GroupBox79.Location = New System.Drawing.Point(351, 1409)
         Me.GroupBox79.Name = "GroupBox79"
         Me.GroupBox79.Size = New System.Drawing.Size(387, 171)
         Me.GroupBox79.Text = "GroupBox79"
@@ -22828,7 +22930,7 @@ Partial Public Class maincad
         Me.GroupBox78.Controls.Add(Me.Label549)
         Me.GroupBox78.Controls.Add(Me.Label541)
         Me.GroupBox78.Controls.Add(Me.Label532)
-        Me.GroupBox78.Location = New System.Drawing.Point(396, 2210)
+        Me.GroupBox78.Location = New System.Drawing.Point(3, 1598)
         Me.GroupBox78.Name = "GroupBox78"
         Me.GroupBox78.Size = New System.Drawing.Size(387, 171)
         Me.GroupBox78.Text = "GroupBox78"
@@ -23042,7 +23144,7 @@ Partial Public Class maincad
         Me.GroupBox82.Controls.Add(Me.Label616)
         Me.GroupBox82.Controls.Add(Me.Label630)
         Me.GroupBox82.Controls.Add(Me.Label631)
-        Me.GroupBox82.Location = New System.Drawing.Point(3, 2387)
+        Me.GroupBox82.Location = New System.Drawing.Point(3, 1775)
         Me.GroupBox82.Name = "GroupBox82"
         Me.GroupBox82.Size = New System.Drawing.Size(792, 170)
         Me.GroupBox82.Text = "GroupBox82"
@@ -23392,7 +23494,7 @@ Partial Public Class maincad
         Me.GroupBox88.Controls.Add(Me.Label730)
         Me.GroupBox88.Controls.Add(Me.Label731)
         Me.GroupBox88.Controls.Add(Me.Label732)
-        Me.GroupBox88.Location = New System.Drawing.Point(3, 2563)
+        Me.GroupBox88.Location = New System.Drawing.Point(3, 1951)
         Me.GroupBox88.Name = "GroupBox88"
         Me.GroupBox88.Size = New System.Drawing.Size(792, 170)
         Me.GroupBox88.Text = "GroupBox88"
@@ -23742,7 +23844,7 @@ Partial Public Class maincad
         Me.GroupBox87.Controls.Add(Me.Label704)
         Me.GroupBox87.Controls.Add(Me.Label705)
         Me.GroupBox87.Controls.Add(Me.Label706)
-        Me.GroupBox87.Location = New System.Drawing.Point(3, 2739)
+        Me.GroupBox87.Location = New System.Drawing.Point(3, 2127)
         Me.GroupBox87.Name = "GroupBox87"
         Me.GroupBox87.Size = New System.Drawing.Size(792, 170)
         Me.GroupBox87.Text = "GroupBox87"
@@ -24092,7 +24194,7 @@ Partial Public Class maincad
         Me.GroupBox86.Controls.Add(Me.Label678)
         Me.GroupBox86.Controls.Add(Me.Label679)
         Me.GroupBox86.Controls.Add(Me.Label680)
-        Me.GroupBox86.Location = New System.Drawing.Point(3, 2915)
+        Me.GroupBox86.Location = New System.Drawing.Point(3, 2303)
         Me.GroupBox86.Name = "GroupBox86"
         Me.GroupBox86.Size = New System.Drawing.Size(792, 170)
         Me.GroupBox86.Text = "GroupBox86"
@@ -24430,7 +24532,7 @@ Partial Public Class maincad
         Me.GroupBox99.Controls.Add(Me.Label柱負担３径２階内任1座背3)
         Me.GroupBox99.Controls.Add(Me.Label柱負担３径２階内120座背3)
         Me.GroupBox99.Controls.Add(Me.Label柱負担３径２階内105座背3)
-        Me.GroupBox99.Location = New System.Drawing.Point(3, 3091)
+        Me.GroupBox99.Location = New System.Drawing.Point(3, 2479)
         Me.GroupBox99.Name = "GroupBox99"
         Me.GroupBox99.Size = New System.Drawing.Size(792, 129)
         Me.GroupBox99.Text = "GroupBox99"
@@ -24698,7 +24800,7 @@ Partial Public Class maincad
         Me.GroupBox98.Controls.Add(Me.Label柱負担３径２階内任1座背2)
         Me.GroupBox98.Controls.Add(Me.Label柱負担３径２階内120座背2)
         Me.GroupBox98.Controls.Add(Me.Label柱負担３径２階内105座背2)
-        Me.GroupBox98.Location = New System.Drawing.Point(3, 3226)
+        Me.GroupBox98.Location = New System.Drawing.Point(3, 2614)
         Me.GroupBox98.Name = "GroupBox98"
         Me.GroupBox98.Size = New System.Drawing.Size(792, 129)
         Me.GroupBox98.Text = "GroupBox98"
@@ -24966,7 +25068,7 @@ Partial Public Class maincad
         Me.GroupBox94.Controls.Add(Me.Label柱負担３径２階内任1座背1)
         Me.GroupBox94.Controls.Add(Me.Label柱負担３径２階内120座背1)
         Me.GroupBox94.Controls.Add(Me.Label柱負担３径２階内105座背1)
-        Me.GroupBox94.Location = New System.Drawing.Point(3, 3361)
+        Me.GroupBox94.Location = New System.Drawing.Point(3, 2749)
         Me.GroupBox94.Name = "GroupBox94"
         Me.GroupBox94.Size = New System.Drawing.Size(792, 129)
         Me.GroupBox94.Text = "GroupBox94"
@@ -25234,7 +25336,7 @@ Partial Public Class maincad
         Me.GroupBox91.Controls.Add(Me.Label柱負担３径２階外任1座背3)
         Me.GroupBox91.Controls.Add(Me.Label柱負担３径２階外120座背3)
         Me.GroupBox91.Controls.Add(Me.Label柱負担３径２階外105座背3)
-        Me.GroupBox91.Location = New System.Drawing.Point(3, 3496)
+        Me.GroupBox91.Location = New System.Drawing.Point(3, 2884)
         Me.GroupBox91.Name = "GroupBox91"
         Me.GroupBox91.Size = New System.Drawing.Size(792, 129)
         Me.GroupBox91.Text = "GroupBox91"
@@ -25502,7 +25604,7 @@ Partial Public Class maincad
         Me.GroupBox90.Controls.Add(Me.Label柱負担３径２階外任1座背2)
         Me.GroupBox90.Controls.Add(Me.Label柱負担３径２階外120座背2)
         Me.GroupBox90.Controls.Add(Me.Label柱負担３径２階外105座背2)
-        Me.GroupBox90.Location = New System.Drawing.Point(3, 3631)
+        Me.GroupBox90.Location = New System.Drawing.Point(3, 3019)
         Me.GroupBox90.Name = "GroupBox90"
         Me.GroupBox90.Size = New System.Drawing.Size(792, 129)
         Me.GroupBox90.Text = "GroupBox90"
@@ -25770,7 +25872,7 @@ Partial Public Class maincad
         Me.GroupBox89.Controls.Add(Me.Label柱負担３径２階外任1座背1)
         Me.GroupBox89.Controls.Add(Me.Label柱負担３径２階外120座背1)
         Me.GroupBox89.Controls.Add(Me.Label柱負担３径２階外105座背1)
-        Me.GroupBox89.Location = New System.Drawing.Point(3, 3766)
+        Me.GroupBox89.Location = New System.Drawing.Point(3, 3154)
         Me.GroupBox89.Name = "GroupBox89"
         Me.GroupBox89.Size = New System.Drawing.Size(792, 129)
         Me.GroupBox89.Text = "GroupBox89"
@@ -26038,7 +26140,7 @@ Partial Public Class maincad
         Me.GroupBox106.Controls.Add(Me.Label柱負担３径１階内任1座背3)
         Me.GroupBox106.Controls.Add(Me.Label柱負担３径１階内120座背3)
         Me.GroupBox106.Controls.Add(Me.Label柱負担３径１階内105座背3)
-        Me.GroupBox106.Location = New System.Drawing.Point(3, 3901)
+        Me.GroupBox106.Location = New System.Drawing.Point(3, 3289)
         Me.GroupBox106.Name = "GroupBox106"
         Me.GroupBox106.Size = New System.Drawing.Size(792, 129)
         Me.GroupBox106.Text = "GroupBox106"
@@ -26306,7 +26408,7 @@ Partial Public Class maincad
         Me.GroupBox105.Controls.Add(Me.Label柱負担３径１階内任1座背2)
         Me.GroupBox105.Controls.Add(Me.Label柱負担３径１階内120座背2)
         Me.GroupBox105.Controls.Add(Me.Label柱負担３径１階内105座背2)
-        Me.GroupBox105.Location = New System.Drawing.Point(3, 4036)
+        Me.GroupBox105.Location = New System.Drawing.Point(3, 3424)
         Me.GroupBox105.Name = "GroupBox105"
         Me.GroupBox105.Size = New System.Drawing.Size(792, 129)
         Me.GroupBox105.Text = "GroupBox105"
@@ -26574,7 +26676,7 @@ Partial Public Class maincad
         Me.GroupBox104.Controls.Add(Me.Label柱負担３径１階内任1座背1)
         Me.GroupBox104.Controls.Add(Me.Label柱負担３径１階内120座背1)
         Me.GroupBox104.Controls.Add(Me.Label柱負担３径１階内105座背1)
-        Me.GroupBox104.Location = New System.Drawing.Point(3, 4171)
+        Me.GroupBox104.Location = New System.Drawing.Point(3, 3559)
         Me.GroupBox104.Name = "GroupBox104"
         Me.GroupBox104.Size = New System.Drawing.Size(792, 129)
         Me.GroupBox104.Text = "GroupBox104"
@@ -26842,7 +26944,7 @@ Partial Public Class maincad
         Me.GroupBox102.Controls.Add(Me.Label柱負担３径１階外任1座背3)
         Me.GroupBox102.Controls.Add(Me.Label柱負担３径１階外120座背3)
         Me.GroupBox102.Controls.Add(Me.Label柱負担３径１階外105座背3)
-        Me.GroupBox102.Location = New System.Drawing.Point(3, 4306)
+        Me.GroupBox102.Location = New System.Drawing.Point(3, 3694)
         Me.GroupBox102.Name = "GroupBox102"
         Me.GroupBox102.Size = New System.Drawing.Size(792, 129)
         Me.GroupBox102.Text = "GroupBox102"
@@ -27110,7 +27212,7 @@ Partial Public Class maincad
         Me.GroupBox101.Controls.Add(Me.Label柱負担３径１階外任1座背2)
         Me.GroupBox101.Controls.Add(Me.Label柱負担３径１階外120座背2)
         Me.GroupBox101.Controls.Add(Me.Label柱負担３径１階外105座背2)
-        Me.GroupBox101.Location = New System.Drawing.Point(3, 4441)
+        Me.GroupBox101.Location = New System.Drawing.Point(3, 3829)
         Me.GroupBox101.Name = "GroupBox101"
         Me.GroupBox101.Size = New System.Drawing.Size(792, 129)
         Me.GroupBox101.Text = "GroupBox101"
@@ -27393,7 +27495,7 @@ Partial Public Class maincad
         Me.GroupBox100.Controls.Add(Me.Label早見表要素8)
         Me.GroupBox100.Controls.Add(Me.Label早見表要素7)
         Me.GroupBox100.Controls.Add(Me.Label早見表要素9)
-        Me.GroupBox100.Location = New System.Drawing.Point(3, 3325)
+        Me.GroupBox100.Location = New System.Drawing.Point(3, 2839)
         Me.GroupBox100.Name = "GroupBox100"
         Me.GroupBox100.Size = New System.Drawing.Size(792, 165)
         Me.GroupBox100.Text = "GroupBox100"
@@ -27746,7 +27848,7 @@ Partial Public Class maincad
         Me.GroupBox85.Controls.Add(Me.Label635)
         Me.GroupBox85.Controls.Add(Me.Label636)
         Me.GroupBox85.Controls.Add(Me.Button簡易重量数値計算)
-        Me.GroupBox85.Location = New System.Drawing.Point(3, 4576)
+        Me.GroupBox85.Location = New System.Drawing.Point(3, 3964)
         Me.GroupBox85.Name = "GroupBox85"
         Me.GroupBox85.Size = New System.Drawing.Size(380, 75)
         Me.GroupBox85.Text = "GroupBox85"
@@ -27817,7 +27919,7 @@ Partial Public Class maincad
         Me.GroupBox107.Controls.Add(Me.Label簡易重量壁断熱荷重２階)
         Me.GroupBox107.Controls.Add(Me.Label簡易重量外壁荷重２階)
         Me.GroupBox107.Controls.Add(Me.Label648)
-        Me.GroupBox107.Location = New System.Drawing.Point(389, 4576)
+        Me.GroupBox107.Location = New System.Drawing.Point(389, 3964)
         Me.GroupBox107.Name = "GroupBox107"
         Me.GroupBox107.Size = New System.Drawing.Size(296, 57)
         Me.GroupBox107.Text = "GroupBox107"
@@ -27890,7 +27992,7 @@ Partial Public Class maincad
         Me.GroupBox108.Controls.Add(Me.Label689)
         Me.GroupBox108.Controls.Add(Me.Label690)
         Me.GroupBox108.Controls.Add(Me.Label691)
-        Me.GroupBox108.Location = New System.Drawing.Point(3, 4657)
+        Me.GroupBox108.Location = New System.Drawing.Point(3, 4045)
         Me.GroupBox108.Name = "GroupBox108"
         Me.GroupBox108.Size = New System.Drawing.Size(756, 116)
         Me.GroupBox108.Text = "GroupBox108"
@@ -28161,7 +28263,7 @@ Partial Public Class maincad
         Me.GroupBox109.Controls.Add(Me.Label694)
         Me.GroupBox109.Controls.Add(Me.Text簡易重量屋根荷重)
         Me.GroupBox109.Controls.Add(Me.Label695)
-        Me.GroupBox109.Location = New System.Drawing.Point(3, 4779)
+        Me.GroupBox109.Location = New System.Drawing.Point(3, 4167)
         Me.GroupBox109.Name = "GroupBox109"
         Me.GroupBox109.Size = New System.Drawing.Size(342, 71)
         Me.GroupBox109.Text = "GroupBox109"
@@ -28244,7 +28346,7 @@ Partial Public Class maincad
         Me.GroupBox110.Controls.Add(Me.Label639)
         Me.GroupBox110.Controls.Add(Me.Text外壁仕上重量15)
         Me.GroupBox110.Controls.Add(Me.Label638)
-        Me.GroupBox110.Location = New System.Drawing.Point(351, 4779)
+        Me.GroupBox110.Location = New System.Drawing.Point(351, 4167)
         Me.GroupBox110.Name = "GroupBox110"
         Me.GroupBox110.Size = New System.Drawing.Size(377, 154)
         Me.GroupBox110.Text = "GroupBox110"
@@ -28398,7 +28500,7 @@ Partial Public Class maincad
         '
         'GroupBox115
         '
-        Me.GroupBox115.Location = New System.Drawing.Point(3, 3496)
+        Me.GroupBox115.Location = New System.Drawing.Point(3, 3010)
         Me.GroupBox115.Name = "GroupBox115"
         Me.GroupBox115.Size = New System.Drawing.Size(60, 40)
         Me.GroupBox115.Text = "GroupBox115"
@@ -28451,7 +28553,7 @@ Partial Public Class maincad
         Me.Group屋根重量3.Controls.Add(Me.Text屋根重量3)
         Me.Group屋根重量3.Controls.Add(Me.Text屋根面積3)
         Me.Group屋根重量3.Controls.Add(Me.Text軒の出係数3)
-        Me.Group屋根重量3.Location = New System.Drawing.Point(3, 3542)
+        Me.Group屋根重量3.Location = New System.Drawing.Point(3, 3056)
         Me.Group屋根重量3.Name = "Group屋根重量3"
         Me.Group屋根重量3.Size = New System.Drawing.Size(772, 100)
         Me.Group屋根重量3.Text = "屋根重量3"
@@ -28567,7 +28669,7 @@ Partial Public Class maincad
         Me.GroupBox72.Controls.Add(Me.Button屋根面積計算2)
         Me.GroupBox72.Controls.Add(Me.Text屋根重量2)
         Me.GroupBox72.Controls.Add(Me.Text屋根面積2)
-        Me.GroupBox72.Location = New System.Drawing.Point(3, 3648)
+        Me.GroupBox72.Location = New System.Drawing.Point(3, 3162)
         Me.GroupBox72.Name = "GroupBox72"
         Me.GroupBox72.Size = New System.Drawing.Size(738, 129)
         Me.GroupBox72.Text = "GroupBox72"
@@ -28813,7 +28915,7 @@ Partial Public Class maincad
         '
         Me.GroupBox56.Controls.Add(Me.Radio屋根勾配20)
         Me.GroupBox56.Controls.Add(Me.Radio屋根勾配21)
-        Me.GroupBox56.Location = New System.Drawing.Point(3, 3783)
+        Me.GroupBox56.Location = New System.Drawing.Point(3, 3297)
         Me.GroupBox56.Name = "GroupBox56"
         Me.GroupBox56.Size = New System.Drawing.Size(188, 43)
         Me.GroupBox56.Text = "GroupBox56"
@@ -28838,7 +28940,7 @@ Partial Public Class maincad
         '
         Me.GroupBox57.Controls.Add(Me.Radio軒の出20)
         Me.GroupBox57.Controls.Add(Me.Radio軒の出21)
-        Me.GroupBox57.Location = New System.Drawing.Point(197, 3783)
+        Me.GroupBox57.Location = New System.Drawing.Point(197, 3297)
         Me.GroupBox57.Name = "GroupBox57"
         Me.GroupBox57.Size = New System.Drawing.Size(164, 43)
         Me.GroupBox57.Text = "GroupBox57"
@@ -28869,8 +28971,7 @@ Partial Public Class maincad
         Me.GroupBox58.Controls.Add(Me.Label149)
         Me.GroupBox58.Controls.Add(Me.Label150)
         Me.GroupBox58.Controls.Add(Me.ShapeContainer5)
-        Me.GroupBox58.Controls.Add(Me.ShapeContainer5)
-        Me.GroupBox58.Location = New System.Drawing.Point(367, 3783)
+        Me.GroupBox58.Location = New System.Drawing.Point(367, 3297)
         Me.GroupBox58.Name = "GroupBox58"
         Me.GroupBox58.Size = New System.Drawing.Size(364, 65)
         Me.GroupBox58.Text = "GroupBox58"
@@ -29001,7 +29102,7 @@ Partial Public Class maincad
         Me.Group屋根重量1.Controls.Add(Me.Label屋根重量1)
         Me.Group屋根重量1.Controls.Add(Me.Label337)
         Me.Group屋根重量1.Controls.Add(Me.Button初期化)
-        Me.Group屋根重量1.Location = New System.Drawing.Point(3, 3854)
+        Me.Group屋根重量1.Location = New System.Drawing.Point(3, 3368)
         Me.Group屋根重量1.Name = "Group屋根重量1"
         Me.Group屋根重量1.Size = New System.Drawing.Size(377, 104)
         Me.Group屋根重量1.Text = "屋根重量1"
@@ -29103,7 +29204,7 @@ Partial Public Class maincad
         Me.GroupBox70.Controls.Add(Me.Label208)
         Me.GroupBox70.Controls.Add(Me.Text屋根積載1)
         Me.GroupBox70.Controls.Add(Me.Label267)
-        Me.GroupBox70.Location = New System.Drawing.Point(386, 3854)
+        Me.GroupBox70.Location = New System.Drawing.Point(386, 3368)
         Me.GroupBox70.Name = "GroupBox70"
         Me.GroupBox70.Size = New System.Drawing.Size(342, 100)
         Me.GroupBox70.Text = "GroupBox70"
@@ -29237,7 +29338,7 @@ Partial Public Class maincad
         Me.GroupBox62.Controls.Add(Me.Button屋根面積計算1)
         Me.GroupBox62.Controls.Add(Me.Text屋根重量1)
         Me.GroupBox62.Controls.Add(Me.Text屋根面積1)
-        Me.GroupBox62.Location = New System.Drawing.Point(3, 3964)
+        Me.GroupBox62.Location = New System.Drawing.Point(3, 3478)
         Me.GroupBox62.Name = "GroupBox62"
         Me.GroupBox62.Size = New System.Drawing.Size(789, 133)
         Me.GroupBox62.Text = "GroupBox62"
@@ -29482,7 +29583,7 @@ Partial Public Class maincad
         '
         Me.GroupBox63.Controls.Add(Me.Radio屋根勾配10)
         Me.GroupBox63.Controls.Add(Me.Radio屋根勾配11)
-        Me.GroupBox63.Location = New System.Drawing.Point(3, 4103)
+        Me.GroupBox63.Location = New System.Drawing.Point(3, 3617)
         Me.GroupBox63.Name = "GroupBox63"
         Me.GroupBox63.Size = New System.Drawing.Size(188, 43)
         Me.GroupBox63.Text = "GroupBox63"
@@ -29507,7 +29608,7 @@ Partial Public Class maincad
         '
         Me.GroupBox64.Controls.Add(Me.Radio軒の出10)
         Me.GroupBox64.Controls.Add(Me.Radio軒の出11)
-        Me.GroupBox64.Location = New System.Drawing.Point(197, 4103)
+        Me.GroupBox64.Location = New System.Drawing.Point(197, 3617)
         Me.GroupBox64.Name = "GroupBox64"
         Me.GroupBox64.Size = New System.Drawing.Size(164, 43)
         Me.GroupBox64.Text = "GroupBox64"
@@ -29538,13 +29639,12 @@ Partial Public Class maincad
         Me.GroupBox65.Controls.Add(Me.Radio屋根仕上11)
         Me.GroupBox65.Controls.Add(Me.Label281)
         Me.GroupBox65.Controls.Add(Me.Label282)
-        Me.GroupBox65.Controls.Add(Me.ShapeContainer4)
         Me.GroupBox65.Controls.Add(Me.Text小屋裏面積11)
         Me.GroupBox65.Controls.Add(Me.Label710)
         Me.GroupBox65.Controls.Add(Me.Text小屋裏荷重11)
         Me.GroupBox65.Controls.Add(Me.Label709)
         Me.GroupBox65.Controls.Add(Me.ShapeContainer4)
-        Me.GroupBox65.Location = New System.Drawing.Point(367, 4103)
+        Me.GroupBox65.Location = New System.Drawing.Point(367, 3617)
         Me.GroupBox65.Name = "GroupBox65"
         Me.GroupBox65.Size = New System.Drawing.Size(386, 100)
         Me.GroupBox65.Text = "GroupBox65"
@@ -29698,7 +29798,7 @@ Partial Public Class maincad
         '
         'GroupBox120
         '
-        Me.GroupBox120.Location = New System.Drawing.Point(734, 4779)
+        Me.GroupBox120.Location = New System.Drawing.Point(734, 4167)
         Me.GroupBox120.Name = "GroupBox120"
         Me.GroupBox120.Size = New System.Drawing.Size(60, 40)
         Me.GroupBox120.Text = "GroupBox120"
@@ -29709,7 +29809,7 @@ Partial Public Class maincad
         Me.Group２階床物置.Controls.Add(Me.Label711)
         Me.Group２階床物置.Controls.Add(Me.Text簡１小屋面積2)
         Me.Group２階床物置.Controls.Add(Me.Label733)
-        Me.Group２階床物置.Location = New System.Drawing.Point(3, 4939)
+        Me.Group２階床物置.Location = New System.Drawing.Point(3, 4327)
         Me.Group２階床物置.Name = "Group２階床物置"
         Me.Group２階床物置.Size = New System.Drawing.Size(276, 46)
         Me.Group２階床物置.Text = "２階床物置"
@@ -29750,7 +29850,7 @@ Partial Public Class maincad
         Me.Group詳細柱負担1.Controls.Add(Me.Label763)
         Me.Group詳細柱負担1.Controls.Add(Me.Label762)
         Me.Group詳細柱負担1.Controls.Add(Me.Label759)
-        Me.Group詳細柱負担1.Location = New System.Drawing.Point(285, 4939)
+        Me.Group詳細柱負担1.Location = New System.Drawing.Point(285, 4327)
         Me.Group詳細柱負担1.Name = "Group詳細柱負担1"
         Me.Group詳細柱負担1.Size = New System.Drawing.Size(342, 57)
         Me.Group詳細柱負担1.Text = "詳細柱負担1"
@@ -29808,7 +29908,7 @@ Partial Public Class maincad
         Me.GroupBox126.Controls.Add(Me.Label757)
         Me.GroupBox126.Controls.Add(Me.Text詳細柱負担２階床面積)
         Me.GroupBox126.Controls.Add(Me.Text詳細柱負担２階階高)
-        Me.GroupBox126.Location = New System.Drawing.Point(3, 4209)
+        Me.GroupBox126.Location = New System.Drawing.Point(3, 3723)
         Me.GroupBox126.Name = "GroupBox126"
         Me.GroupBox126.Size = New System.Drawing.Size(210, 46)
         Me.GroupBox126.Text = "GroupBox126"
@@ -29891,7 +29991,7 @@ Partial Public Class maincad
         Me.GroupBox125.Controls.Add(Me.Check柱負担5印刷)
         Me.GroupBox125.Controls.Add(Me.Check柱負担4印刷)
         Me.GroupBox125.Controls.Add(Me.Check柱負担3印刷)
-        Me.GroupBox125.Location = New System.Drawing.Point(3, 5002)
+        Me.GroupBox125.Location = New System.Drawing.Point(3, 4390)
         Me.GroupBox125.Name = "GroupBox125"
         Me.GroupBox125.Size = New System.Drawing.Size(778, 216)
         Me.GroupBox125.Text = "GroupBox125"
@@ -30362,7 +30462,7 @@ Partial Public Class maincad
         Me.GroupBox111.Controls.Add(Me.Label724)
         Me.GroupBox111.Controls.Add(Me.Button特殊壁仕様一括)
         Me.GroupBox111.Controls.Add(Me.Label747)
-        Me.GroupBox111.Location = New System.Drawing.Point(3, 1048)
+        Me.GroupBox111.Location = New System.Drawing.Point(3, 300)
         Me.GroupBox111.Name = "GroupBox111"
         Me.GroupBox111.Size = New System.Drawing.Size(785, 126)
         Me.GroupBox111.Text = "GroupBox111"
@@ -30619,7 +30719,7 @@ Partial Public Class maincad
         Me.GroupBox112.Controls.Add(Me.Label748)
         Me.GroupBox112.Controls.Add(Me.Text詳細柱負担２階柱小径)
         Me.GroupBox112.Controls.Add(Me.Text詳細柱負担１階柱小径)
-        Me.GroupBox112.Location = New System.Drawing.Point(219, 4209)
+        Me.GroupBox112.Location = New System.Drawing.Point(219, 3723)
         Me.GroupBox112.Name = "GroupBox112"
         Me.GroupBox112.Size = New System.Drawing.Size(340, 93)
         Me.GroupBox112.Text = "GroupBox112"
@@ -30721,7 +30821,7 @@ Partial Public Class maincad
         Me.GroupBox113.Controls.Add(Me.Label768)
         Me.GroupBox113.Controls.Add(Me.Button簡易初期化)
         Me.GroupBox113.Controls.Add(Me.Button柱小径負担初期化)
-        Me.GroupBox113.Location = New System.Drawing.Point(3, 5224)
+        Me.GroupBox113.Location = New System.Drawing.Point(3, 3822)
         Me.GroupBox113.Name = "GroupBox113"
         Me.GroupBox113.Size = New System.Drawing.Size(384, 176)
         Me.GroupBox113.Text = "GroupBox113"
@@ -30883,7 +30983,7 @@ Partial Public Class maincad
         '
         Me.GroupBox114.Controls.Add(Me.Radio建物用途2)
         Me.GroupBox114.Controls.Add(Me.Radio建物用途1)
-        Me.GroupBox114.Location = New System.Drawing.Point(393, 5224)
+        Me.GroupBox114.Location = New System.Drawing.Point(3, 4612)
         Me.GroupBox114.Name = "GroupBox114"
         Me.GroupBox114.Size = New System.Drawing.Size(174, 43)
         Me.GroupBox114.Text = "GroupBox114"
@@ -30914,7 +31014,7 @@ Partial Public Class maincad
         Me.Group建物軒勾配.Controls.Add(Me.Text建物軒出)
         Me.Group建物軒勾配.Controls.Add(Me.Check建物軒勾配)
         Me.Group建物軒勾配.Controls.Add(Me.Label建物用途)
-        Me.Group建物軒勾配.Location = New System.Drawing.Point(3, 4308)
+        Me.Group建物軒勾配.Location = New System.Drawing.Point(393, 3822)
         Me.Group建物軒勾配.Name = "Group建物軒勾配"
         Me.Group建物軒勾配.Size = New System.Drawing.Size(382, 71)
         Me.Group建物軒勾配.Text = "建物軒勾配"
@@ -30989,7 +31089,7 @@ Partial Public Class maincad
         Me.Group簡易建物軒勾配.Controls.Add(Me.Text簡易建物軒出)
         Me.Group簡易建物軒勾配.Controls.Add(Me.Check簡易建物軒勾配)
         Me.Group簡易建物軒勾配.Controls.Add(Me.Label簡易建物用途)
-        Me.Group簡易建物軒勾配.Location = New System.Drawing.Point(3, 5406)
+        Me.Group簡易建物軒勾配.Location = New System.Drawing.Point(183, 4612)
         Me.Group簡易建物軒勾配.Name = "Group簡易建物軒勾配"
         Me.Group簡易建物軒勾配.Size = New System.Drawing.Size(340, 64)
         Me.Group簡易建物軒勾配.Text = "簡易建物軒勾配"
@@ -31060,7 +31160,7 @@ Partial Public Class maincad
         Me.Group詳細建物辺長2.Controls.Add(Me.Label788)
         Me.Group詳細建物辺長2.Controls.Add(Me.Text詳細建物長辺長2)
         Me.Group詳細建物辺長2.Controls.Add(Me.Text詳細建物短辺長2)
-        Me.Group詳細建物辺長2.Location = New System.Drawing.Point(391, 4308)
+        Me.Group詳細建物辺長2.Location = New System.Drawing.Point(3, 4004)
         Me.Group詳細建物辺長2.Name = "Group詳細建物辺長2"
         Me.Group詳細建物辺長2.Size = New System.Drawing.Size(276, 46)
         Me.Group詳細建物辺長2.Text = "詳細建物辺長2"
@@ -31201,7 +31301,7 @@ Partial Public Class maincad
         Me.Group詳細建物辺長1.Controls.Add(Me.Label845)
         Me.Group詳細建物辺長1.Controls.Add(Me.Label早見１階柱小径比率)
         Me.Group詳細建物辺長1.Controls.Add(Me.Label早見２階柱小径比率)
-        Me.Group詳細建物辺長1.Location = New System.Drawing.Point(3, 4385)
+        Me.Group詳細建物辺長1.Location = New System.Drawing.Point(3, 4056)
         Me.Group詳細建物辺長1.Name = "Group詳細建物辺長1"
         Me.Group詳細建物辺長1.Size = New System.Drawing.Size(788, 339)
         Me.Group詳細建物辺長1.Text = "詳細建物辺長1"
@@ -32055,7 +32155,7 @@ Partial Public Class maincad
         '
         'GroupBox92
         '
-        Me.GroupBox92.Location = New System.Drawing.Point(349, 5406)
+        Me.GroupBox92.Location = New System.Drawing.Point(529, 4612)
         Me.GroupBox92.Name = "GroupBox92"
         Me.GroupBox92.Size = New System.Drawing.Size(60, 40)
         Me.GroupBox92.Text = "GroupBox92"
@@ -32064,7 +32164,7 @@ Partial Public Class maincad
         '
         Me.GroupBox116.Controls.Add(Me.Label857)
         Me.GroupBox116.Controls.Add(Me.Text詳細柱負担補足事項)
-        Me.GroupBox116.Location = New System.Drawing.Point(3, 4730)
+        Me.GroupBox116.Location = New System.Drawing.Point(3, 4401)
         Me.GroupBox116.Name = "GroupBox116"
         Me.GroupBox116.Size = New System.Drawing.Size(144, 46)
         Me.GroupBox116.Text = "GroupBox116"
@@ -32098,7 +32198,7 @@ Partial Public Class maincad
         Me.GroupBox117.Controls.Add(Me.Combo詳細柱負担２階JAS)
         Me.GroupBox117.Controls.Add(Me.Label858)
         Me.GroupBox117.Controls.Add(Me.Text柱負担補足事項)
-        Me.GroupBox117.Location = New System.Drawing.Point(153, 4730)
+        Me.GroupBox117.Location = New System.Drawing.Point(153, 4401)
         Me.GroupBox117.Name = "GroupBox117"
         Me.GroupBox117.Size = New System.Drawing.Size(332, 117)
         Me.GroupBox117.Text = "GroupBox117"
@@ -32223,7 +32323,7 @@ Partial Public Class maincad
         Me.GroupBox118.Controls.Add(Me.Label柱負担２階建物高)
         Me.GroupBox118.Controls.Add(Me.Label建物計算高)
         Me.GroupBox118.Controls.Add(Me.Checkベタ基礎頁印刷)
-        Me.GroupBox118.Location = New System.Drawing.Point(3, 4853)
+        Me.GroupBox118.Location = New System.Drawing.Point(3, 4524)
         Me.GroupBox118.Name = "GroupBox118"
         Me.GroupBox118.Size = New System.Drawing.Size(780, 120)
         Me.GroupBox118.Text = "GroupBox118"
@@ -32455,7 +32555,7 @@ Partial Public Class maincad
         Me.GroupBox119.Controls.Add(Me.Label早見表要素11)
         Me.GroupBox119.Controls.Add(Me.Label早見表要素10)
         Me.GroupBox119.Controls.Add(Me.Text準２材質)
-        Me.GroupBox119.Location = New System.Drawing.Point(415, 5406)
+        Me.GroupBox119.Location = New System.Drawing.Point(3, 4682)
         Me.GroupBox119.Name = "GroupBox119"
         Me.GroupBox119.Size = New System.Drawing.Size(362, 179)
         Me.GroupBox119.Text = "GroupBox119"
@@ -32639,10 +32739,11 @@ Partial Public Class maincad
         '
         'RadioButton準壁7
         '
-        Me.RadioButton準壁7.Location = New System.Drawing.Point(400, 129)
+        Me.RadioButton準壁7.Location = New System.Drawing.Point(27, 792)
         Me.RadioButton準壁7.Name = "RadioButton準壁7"
-        Me.RadioButton準壁7.AutoSize = True
-        Me.RadioButton準壁7.Size = New System.Drawing.Size(51, 16)
+        Me.RadioButton準壁7.Appearance = System.Windows.Forms.Appearance.Button
+        Me.RadioButton準壁7.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.RadioButton準壁7.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton準壁7.Text = "準壁7"
         Me.RadioButton準壁7.Tag = "300"
         '
@@ -32650,7 +32751,7 @@ Partial Public Class maincad
         '
         Me.GroupBox121.Controls.Add(Me.Label874)
         Me.GroupBox121.Controls.Add(Me.Label875)
-        Me.GroupBox121.Location = New System.Drawing.Point(3, 5591)
+        Me.GroupBox121.Location = New System.Drawing.Point(371, 4682)
         Me.GroupBox121.Name = "GroupBox121"
         Me.GroupBox121.Size = New System.Drawing.Size(144, 39)
         Me.GroupBox121.Text = "GroupBox121"
@@ -32678,7 +32779,7 @@ Partial Public Class maincad
         Me.GroupBox123.Controls.Add(Me.Radio準７３)
         Me.GroupBox123.Controls.Add(Me.Radio準７２)
         Me.GroupBox123.Controls.Add(Me.Radio準７１)
-        Me.GroupBox123.Location = New System.Drawing.Point(3, 415)
+        Me.GroupBox123.Location = New System.Drawing.Point(3, 1133)
         Me.GroupBox123.Name = "GroupBox123"
         Me.GroupBox123.Size = New System.Drawing.Size(322, 43)
         Me.GroupBox123.Text = "GroupBox123"
@@ -32712,7 +32813,7 @@ Partial Public Class maincad
         Me.GroupBox122.Controls.Add(Me.Button積雪状態呼出)
         Me.GroupBox122.Controls.Add(Me.Label積雪状態)
         Me.GroupBox122.Controls.Add(Me.Label882)
-        Me.GroupBox122.Location = New System.Drawing.Point(331, 415)
+        Me.GroupBox122.Location = New System.Drawing.Point(331, 1133)
         Me.GroupBox122.Name = "GroupBox122"
         Me.GroupBox122.Size = New System.Drawing.Size(230, 50)
         Me.GroupBox122.Text = "GroupBox122"
@@ -32784,6 +32885,7 @@ Partial Public Class maincad
         Me.Panel積雪状態.Size = New System.Drawing.Size(805, 59)
         Me.Panel積雪状態.AutoScroll = True
         Me.Panel積雪状態.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Panel積雪状態.Visible = False
         '
         'Label887
         '
@@ -32962,7 +33064,7 @@ Partial Public Class maincad
         Me.Group屋根重量2.Controls.Add(Me.Text屋根地震時重量2)
         Me.Group屋根重量2.Controls.Add(Me.Text屋根積載2)
         Me.Group屋根重量2.Controls.Add(Me.Text屋根面積02)
-        Me.Group屋根重量2.Location = New System.Drawing.Point(3, 4979)
+        Me.Group屋根重量2.Location = New System.Drawing.Point(3, 4650)
         Me.Group屋根重量2.Name = "Group屋根重量2"
         Me.Group屋根重量2.Size = New System.Drawing.Size(376, 100)
         Me.Group屋根重量2.Text = "屋根重量2"
@@ -33210,9 +33312,6 @@ Partial Public Class maincad
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(884, 662)
-        Me.Controls.Add(Me.Panel入力状態)
-        Me.Controls.Add(Me.Panelグリッド分割)
-        Me.Controls.Add(Me.Panel上下階枠)
         Me.Controls.Add(Me.Panel進捗)
         Me.Controls.Add(Me.Panel印刷)
         Me.Controls.Add(Me.Panel壁仕様設定)
@@ -33228,6 +33327,9 @@ Partial Public Class maincad
         Me.Controls.Add(Me.Panel計測)
         Me.Controls.Add(Me.Panel属性移動)
         Me.Controls.Add(Me.Panel筋かい表)
+        Me.Controls.Add(Me.Panel入力状態)
+        Me.Controls.Add(Me.Panelグリッド分割)
+        Me.Controls.Add(Me.Panel上下階枠)
         Me.Controls.Add(Me.ListBox8)
         Me.Controls.Add(Me.TabControl1)
         Me.Controls.Add(Me.GroupBox3)
