@@ -4149,7 +4149,7 @@ Partial Public Class maincad
         Me.RadioButton特殊H.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton特殊H.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊H.Text = "特殊H"
-        Me.RadioButton特殊H.Tag = "20"
+        Me.RadioButton特殊H.Tag = "65"
         '
         'RadioButton特殊G
         '
@@ -4159,7 +4159,7 @@ Partial Public Class maincad
         Me.RadioButton特殊G.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton特殊G.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊G.Text = "特殊G"
-        Me.RadioButton特殊G.Tag = "21"
+        Me.RadioButton特殊G.Tag = "64"
         '
         'RadioButton特殊F
         '
@@ -4169,7 +4169,7 @@ Partial Public Class maincad
         Me.RadioButton特殊F.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton特殊F.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊F.Text = "特殊F"
-        Me.RadioButton特殊F.Tag = "22"
+        Me.RadioButton特殊F.Tag = "63"
         '
         'RadioButton特殊E
         '
@@ -4179,7 +4179,7 @@ Partial Public Class maincad
         Me.RadioButton特殊E.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton特殊E.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊E.Text = "特殊E"
-        Me.RadioButton特殊E.Tag = "23"
+        Me.RadioButton特殊E.Tag = "62"
         '
         'RadioButton特殊D
         '
@@ -4189,7 +4189,7 @@ Partial Public Class maincad
         Me.RadioButton特殊D.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton特殊D.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊D.Text = "特殊D"
-        Me.RadioButton特殊D.Tag = "24"
+        Me.RadioButton特殊D.Tag = "61"
         '
         'RadioButton特殊C
         '
@@ -4199,7 +4199,7 @@ Partial Public Class maincad
         Me.RadioButton特殊C.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton特殊C.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊C.Text = "特殊C"
-        Me.RadioButton特殊C.Tag = "25"
+        Me.RadioButton特殊C.Tag = "60"
         '
         'RadioButton特殊B
         '
@@ -4209,7 +4209,7 @@ Partial Public Class maincad
         Me.RadioButton特殊B.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton特殊B.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊B.Text = "特殊B"
-        Me.RadioButton特殊B.Tag = "26"
+        Me.RadioButton特殊B.Tag = "59"
         '
         'RadioButton特殊A
         '
@@ -4219,7 +4219,7 @@ Partial Public Class maincad
         Me.RadioButton特殊A.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton特殊A.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊A.Text = "特殊A"
-        Me.RadioButton特殊A.Tag = "27"
+        Me.RadioButton特殊A.Tag = "58"
         '
         'RadioButton制震金具
         '
@@ -4229,7 +4229,7 @@ Partial Public Class maincad
         Me.RadioButton制震金具.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton制震金具.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton制震金具.Text = "制震金具"
-        Me.RadioButton制震金具.Tag = "28"
+        Me.RadioButton制震金具.Tag = "57"
         '
         'RadioButton数値入力
         '
@@ -4239,7 +4239,7 @@ Partial Public Class maincad
         Me.RadioButton数値入力.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton数値入力.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton数値入力.Text = "数値入力"
-        Me.RadioButton数値入力.Tag = "29"
+        Me.RadioButton数値入力.Tag = "55"
         '
         'RadioButton特殊壁
         '
@@ -4249,7 +4249,7 @@ Partial Public Class maincad
         Me.RadioButton特殊壁.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton特殊壁.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊壁.Text = "特殊壁"
-        Me.RadioButton特殊壁.Tag = "30"
+        Me.RadioButton特殊壁.Tag = "54"
         '
         'RadioButton耐壁線
         '
@@ -4259,7 +4259,7 @@ Partial Public Class maincad
         Me.RadioButton耐壁線.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton耐壁線.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton耐壁線.Text = "耐壁線"
-        Me.RadioButton耐壁線.Tag = "31"
+        Me.RadioButton耐壁線.Tag = "27"
         '
         'RadioButton火打
         '
@@ -4269,7 +4269,7 @@ Partial Public Class maincad
         Me.RadioButton火打.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton火打.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton火打.Text = "火打"
-        Me.RadioButton火打.Tag = "32"
+        Me.RadioButton火打.Tag = "47"
         '
         'RadioButton多角入力
         '
@@ -4279,7 +4279,7 @@ Partial Public Class maincad
         Me.RadioButton多角入力.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton多角入力.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton多角入力.Text = "多角入力"
-        Me.RadioButton多角入力.Tag = "33"
+        Me.RadioButton多角入力.Tag = "46"
         '
         'RadioButton準壁6
         '
@@ -4289,7 +4289,7 @@ Partial Public Class maincad
         Me.RadioButton準壁6.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton準壁6.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton準壁6.Text = "準壁6"
-        Me.RadioButton準壁6.Tag = "34"
+        Me.RadioButton準壁6.Tag = "53"
         '
         'RadioButton準壁5
         '
@@ -4299,7 +4299,7 @@ Partial Public Class maincad
         Me.RadioButton準壁5.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton準壁5.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton準壁5.Text = "準壁5"
-        Me.RadioButton準壁5.Tag = "35"
+        Me.RadioButton準壁5.Tag = "52"
         '
         'RadioButton準壁4
         '
@@ -4309,7 +4309,7 @@ Partial Public Class maincad
         Me.RadioButton準壁4.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton準壁4.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton準壁4.Text = "準壁4"
-        Me.RadioButton準壁4.Tag = "36"
+        Me.RadioButton準壁4.Tag = "51"
         '
         'RadioButton準壁3
         '
@@ -4319,7 +4319,7 @@ Partial Public Class maincad
         Me.RadioButton準壁3.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton準壁3.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton準壁3.Text = "準壁3"
-        Me.RadioButton準壁3.Tag = "37"
+        Me.RadioButton準壁3.Tag = "50"
         '
         'RadioButton準壁2
         '
@@ -4329,7 +4329,7 @@ Partial Public Class maincad
         Me.RadioButton準壁2.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton準壁2.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton準壁2.Text = "準壁2"
-        Me.RadioButton準壁2.Tag = "38"
+        Me.RadioButton準壁2.Tag = "49"
         '
         'RadioButton出隅柱
         '
@@ -4339,7 +4339,7 @@ Partial Public Class maincad
         Me.RadioButton出隅柱.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton出隅柱.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton出隅柱.Text = "出隅柱"
-        Me.RadioButton出隅柱.Tag = "39"
+        Me.RadioButton出隅柱.Tag = "45"
         '
         'RadioButton準壁1
         '
@@ -4349,7 +4349,7 @@ Partial Public Class maincad
         Me.RadioButton準壁1.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton準壁1.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton準壁1.Text = "準壁1"
-        Me.RadioButton準壁1.Tag = "40"
+        Me.RadioButton準壁1.Tag = "48"
         '
         'RadioButton通し柱
         '
@@ -4359,7 +4359,7 @@ Partial Public Class maincad
         Me.RadioButton通し柱.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton通し柱.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton通し柱.Text = "通し柱"
-        Me.RadioButton通し柱.Tag = "41"
+        Me.RadioButton通し柱.Tag = "44"
         '
         'RadioButtonＹ方向
         '
@@ -4369,7 +4369,7 @@ Partial Public Class maincad
         Me.RadioButtonＹ方向.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButtonＹ方向.Size = New System.Drawing.Size(23, 23)
         Me.RadioButtonＹ方向.Text = "Ｙ方向"
-        Me.RadioButtonＹ方向.Tag = "42"
+        Me.RadioButtonＹ方向.Tag = "43"
         '
         'RadioButtonＸ方向
         '
@@ -4379,7 +4379,7 @@ Partial Public Class maincad
         Me.RadioButtonＸ方向.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButtonＸ方向.Size = New System.Drawing.Size(23, 23)
         Me.RadioButtonＸ方向.Text = "Ｘ方向"
-        Me.RadioButtonＸ方向.Tag = "43"
+        Me.RadioButtonＸ方向.Tag = "42"
         '
         'RadioButton梁配置
         '
@@ -4389,7 +4389,7 @@ Partial Public Class maincad
         Me.RadioButton梁配置.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton梁配置.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton梁配置.Text = "梁配置"
-        Me.RadioButton梁配置.Tag = "44"
+        Me.RadioButton梁配置.Tag = "41"
         '
         'RadioButton単柱
         '
@@ -4399,7 +4399,7 @@ Partial Public Class maincad
         Me.RadioButton単柱.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton単柱.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton単柱.Text = "単柱"
-        Me.RadioButton単柱.Tag = "45"
+        Me.RadioButton単柱.Tag = "40"
         '
         'RadioButton平行複写
         '
@@ -4409,7 +4409,7 @@ Partial Public Class maincad
         Me.RadioButton平行複写.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton平行複写.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton平行複写.Text = "平行複写"
-        Me.RadioButton平行複写.Tag = "46"
+        Me.RadioButton平行複写.Tag = "26"
         '
         'RadioButton壁50
         '
@@ -4419,7 +4419,7 @@ Partial Public Class maincad
         Me.RadioButton壁50.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton壁50.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton壁50.Text = "壁50"
-        Me.RadioButton壁50.Tag = "47"
+        Me.RadioButton壁50.Tag = "39"
         '
         'RadioButton壁45
         '
@@ -4429,7 +4429,7 @@ Partial Public Class maincad
         Me.RadioButton壁45.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton壁45.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton壁45.Text = "壁45"
-        Me.RadioButton壁45.Tag = "48"
+        Me.RadioButton壁45.Tag = "38"
         '
         'RadioButton壁40
         '
@@ -4439,7 +4439,7 @@ Partial Public Class maincad
         Me.RadioButton壁40.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton壁40.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton壁40.Text = "壁40"
-        Me.RadioButton壁40.Tag = "49"
+        Me.RadioButton壁40.Tag = "37"
         '
         'RadioButton壁35
         '
@@ -4449,7 +4449,7 @@ Partial Public Class maincad
         Me.RadioButton壁35.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton壁35.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton壁35.Text = "壁35"
-        Me.RadioButton壁35.Tag = "50"
+        Me.RadioButton壁35.Tag = "36"
         '
         'RadioButton壁30
         '
@@ -4459,7 +4459,7 @@ Partial Public Class maincad
         Me.RadioButton壁30.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton壁30.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton壁30.Text = "壁30"
-        Me.RadioButton壁30.Tag = "51"
+        Me.RadioButton壁30.Tag = "35"
         '
         'RadioButton壁25
         '
@@ -4469,7 +4469,7 @@ Partial Public Class maincad
         Me.RadioButton壁25.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton壁25.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton壁25.Text = "壁25"
-        Me.RadioButton壁25.Tag = "52"
+        Me.RadioButton壁25.Tag = "34"
         '
         'RadioButton壁20
         '
@@ -4479,7 +4479,7 @@ Partial Public Class maincad
         Me.RadioButton壁20.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton壁20.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton壁20.Text = "壁20"
-        Me.RadioButton壁20.Tag = "53"
+        Me.RadioButton壁20.Tag = "33"
         '
         'RadioButton壁15
         '
@@ -4489,7 +4489,7 @@ Partial Public Class maincad
         Me.RadioButton壁15.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton壁15.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton壁15.Text = "壁15"
-        Me.RadioButton壁15.Tag = "54"
+        Me.RadioButton壁15.Tag = "32"
         '
         'RadioButton壁10
         '
@@ -4499,7 +4499,7 @@ Partial Public Class maincad
         Me.RadioButton壁10.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton壁10.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton壁10.Text = "壁10"
-        Me.RadioButton壁10.Tag = "55"
+        Me.RadioButton壁10.Tag = "31"
         '
         'RadioButton壁05
         '
@@ -4509,7 +4509,7 @@ Partial Public Class maincad
         Me.RadioButton壁05.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton壁05.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton壁05.Text = "壁05"
-        Me.RadioButton壁05.Tag = "56"
+        Me.RadioButton壁05.Tag = "30"
         '
         'RadioButton三角床
         '
@@ -4519,7 +4519,7 @@ Partial Public Class maincad
         Me.RadioButton三角床.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton三角床.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton三角床.Text = "三角床"
-        Me.RadioButton三角床.Tag = "57"
+        Me.RadioButton三角床.Tag = "28"
         '
         'RadioButton複写
         '
@@ -4529,7 +4529,7 @@ Partial Public Class maincad
         Me.RadioButton複写.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton複写.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton複写.Text = "複写"
-        Me.RadioButton複写.Tag = "58"
+        Me.RadioButton複写.Tag = "25"
         '
         'RadioButton選択
         '
@@ -4539,7 +4539,7 @@ Partial Public Class maincad
         Me.RadioButton選択.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton選択.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton選択.Text = "選択"
-        Me.RadioButton選択.Tag = "59"
+        Me.RadioButton選択.Tag = "20"
         '
         'RadioButton移動
         '
@@ -4549,7 +4549,7 @@ Partial Public Class maincad
         Me.RadioButton移動.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton移動.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton移動.Text = "移動"
-        Me.RadioButton移動.Tag = "60"
+        Me.RadioButton移動.Tag = "24"
         '
         'RadioButton四角床
         '
@@ -4559,7 +4559,7 @@ Partial Public Class maincad
         Me.RadioButton四角床.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton四角床.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton四角床.Text = "四角床"
-        Me.RadioButton四角床.Tag = "61"
+        Me.RadioButton四角床.Tag = "29"
         '
         'RadioButtonエリア削除
         '
@@ -4569,7 +4569,7 @@ Partial Public Class maincad
         Me.RadioButtonエリア削除.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButtonエリア削除.Size = New System.Drawing.Size(23, 23)
         Me.RadioButtonエリア削除.Text = "エリア削除"
-        Me.RadioButtonエリア削除.Tag = "62"
+        Me.RadioButtonエリア削除.Tag = "23"
         '
         'RadioButton単線削除
         '
@@ -4579,7 +4579,7 @@ Partial Public Class maincad
         Me.RadioButton単線削除.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton単線削除.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton単線削除.Text = "単線削除"
-        Me.RadioButton単線削除.Tag = "63"
+        Me.RadioButton単線削除.Tag = "22"
         '
         'RadioButton補助線
         '
@@ -4589,7 +4589,7 @@ Partial Public Class maincad
         Me.RadioButton補助線.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton補助線.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton補助線.Text = "補助線"
-        Me.RadioButton補助線.Tag = "64"
+        Me.RadioButton補助線.Tag = "21"
         '
         'RadioButton入接金物
         '
@@ -4599,7 +4599,7 @@ Partial Public Class maincad
         Me.RadioButton入接金物.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton入接金物.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton入接金物.Text = "入接金物"
-        Me.RadioButton入接金物.Tag = "65"
+        Me.RadioButton入接金物.Tag = "56"
         '
         'RadioButton特殊T
         '
@@ -4609,7 +4609,7 @@ Partial Public Class maincad
         Me.RadioButton特殊T.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton特殊T.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊T.Text = "特殊T"
-        Me.RadioButton特殊T.Tag = "66"
+        Me.RadioButton特殊T.Tag = "77"
         '
         'RadioButton特殊S
         '
@@ -4619,7 +4619,7 @@ Partial Public Class maincad
         Me.RadioButton特殊S.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton特殊S.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊S.Text = "特殊S"
-        Me.RadioButton特殊S.Tag = "67"
+        Me.RadioButton特殊S.Tag = "76"
         '
         'RadioButton特殊R
         '
@@ -4629,7 +4629,7 @@ Partial Public Class maincad
         Me.RadioButton特殊R.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton特殊R.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊R.Text = "特殊R"
-        Me.RadioButton特殊R.Tag = "68"
+        Me.RadioButton特殊R.Tag = "75"
         '
         'RadioButton特殊Q
         '
@@ -4639,7 +4639,7 @@ Partial Public Class maincad
         Me.RadioButton特殊Q.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton特殊Q.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊Q.Text = "特殊Q"
-        Me.RadioButton特殊Q.Tag = "69"
+        Me.RadioButton特殊Q.Tag = "74"
         '
         'RadioButton特殊P
         '
@@ -4649,7 +4649,7 @@ Partial Public Class maincad
         Me.RadioButton特殊P.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton特殊P.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊P.Text = "特殊P"
-        Me.RadioButton特殊P.Tag = "70"
+        Me.RadioButton特殊P.Tag = "73"
         '
         'RadioButton特殊O
         '
@@ -4659,7 +4659,7 @@ Partial Public Class maincad
         Me.RadioButton特殊O.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton特殊O.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊O.Text = "特殊O"
-        Me.RadioButton特殊O.Tag = "71"
+        Me.RadioButton特殊O.Tag = "72"
         '
         'RadioButton特殊N
         '
@@ -4669,7 +4669,7 @@ Partial Public Class maincad
         Me.RadioButton特殊N.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton特殊N.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊N.Text = "特殊N"
-        Me.RadioButton特殊N.Tag = "72"
+        Me.RadioButton特殊N.Tag = "71"
         '
         'RadioButton特殊M
         '
@@ -4679,7 +4679,7 @@ Partial Public Class maincad
         Me.RadioButton特殊M.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton特殊M.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊M.Text = "特殊M"
-        Me.RadioButton特殊M.Tag = "73"
+        Me.RadioButton特殊M.Tag = "70"
         '
         'RadioButton特殊L
         '
@@ -4689,7 +4689,7 @@ Partial Public Class maincad
         Me.RadioButton特殊L.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton特殊L.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊L.Text = "特殊L"
-        Me.RadioButton特殊L.Tag = "74"
+        Me.RadioButton特殊L.Tag = "69"
         '
         'RadioButton特殊K
         '
@@ -4699,7 +4699,7 @@ Partial Public Class maincad
         Me.RadioButton特殊K.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton特殊K.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊K.Text = "特殊K"
-        Me.RadioButton特殊K.Tag = "75"
+        Me.RadioButton特殊K.Tag = "68"
         '
         'RadioButton特殊J
         '
@@ -4709,7 +4709,7 @@ Partial Public Class maincad
         Me.RadioButton特殊J.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton特殊J.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊J.Text = "特殊J"
-        Me.RadioButton特殊J.Tag = "76"
+        Me.RadioButton特殊J.Tag = "67"
         '
         'RadioButton特殊I
         '
@@ -4719,7 +4719,7 @@ Partial Public Class maincad
         Me.RadioButton特殊I.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton特殊I.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton特殊I.Text = "特殊I"
-        Me.RadioButton特殊I.Tag = "77"
+        Me.RadioButton特殊I.Tag = "66"
         '
         'ToolStrip新規作成
         '
@@ -5643,7 +5643,7 @@ Partial Public Class maincad
         Me.RadioButton直角点.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton直角点.Size = New System.Drawing.Size(46, 20)
         Me.RadioButton直角点.Text = "直角点"
-        Me.RadioButton直角点.Tag = "83"
+        Me.RadioButton直角点.Tag = "85"
         '
         'RadioButton中点
         '
@@ -5653,7 +5653,7 @@ Partial Public Class maincad
         Me.RadioButton中点.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton中点.Size = New System.Drawing.Size(34, 20)
         Me.RadioButton中点.Text = "中点"
-        Me.RadioButton中点.Tag = "82"
+        Me.RadioButton中点.Tag = "86"
         '
         'RadioButton交点
         '
@@ -5663,7 +5663,7 @@ Partial Public Class maincad
         Me.RadioButton交点.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton交点.Size = New System.Drawing.Size(34, 20)
         Me.RadioButton交点.Text = "交点"
-        Me.RadioButton交点.Tag = "85"
+        Me.RadioButton交点.Tag = "83"
         '
         'RadioButton端点
         '
@@ -5673,7 +5673,7 @@ Partial Public Class maincad
         Me.RadioButton端点.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton端点.Size = New System.Drawing.Size(34, 20)
         Me.RadioButton端点.Text = "端点"
-        Me.RadioButton端点.Tag = "86"
+        Me.RadioButton端点.Tag = "82"
         '
         'RadioButtonフリー
         '
@@ -5907,6 +5907,14 @@ Partial Public Class maincad
         '
         'TabPage5
         '
+        Me.TabPage5.Controls.Add(Me.Group柱負担5)
+        Me.TabPage5.Controls.Add(Me.Group柱負担4)
+        Me.TabPage5.Controls.Add(Me.Group柱負担3)
+        Me.TabPage5.Controls.Add(Me.Group柱負担2)
+        Me.TabPage5.Controls.Add(Me.Group柱負担1)
+        Me.TabPage5.Controls.Add(Me.Group柱負担入力２階)
+        Me.TabPage5.Controls.Add(Me.Group柱負担入力１階)
+        Me.TabPage5.Controls.Add(Me.Group詳細柱負担1)
         Me.TabPage5.Name = "TabPage5"
         Me.TabPage5.Size = New System.Drawing.Size(842, 574)
         Me.TabPage5.Text = ma.ml.pgp()
@@ -9474,6 +9482,9 @@ Partial Public Class maincad
         Me.Numeric１階考無置換床.Location = New System.Drawing.Point(100, 19)
         Me.Numeric１階考無置換床.Name = "Numeric１階考無置換床"
         Me.Numeric１階考無置換床.Size = New System.Drawing.Size(60, 19)
+        Me.Numeric１階考無置換床.DecimalPlaces = 2
+        Me.Numeric１階考無置換床.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
+        Me.Numeric１階考無置換床.Maximum = New Decimal(New Integer() {100000, 0, 0, 0})
         Me.Numeric１階考無置換床.Tag = "5"
         '
         'Numeric１階ポーチ
@@ -9481,6 +9492,9 @@ Partial Public Class maincad
         Me.Numeric１階ポーチ.Location = New System.Drawing.Point(166, 19)
         Me.Numeric１階ポーチ.Name = "Numeric１階ポーチ"
         Me.Numeric１階ポーチ.Size = New System.Drawing.Size(60, 19)
+        Me.Numeric１階ポーチ.DecimalPlaces = 2
+        Me.Numeric１階ポーチ.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
+        Me.Numeric１階ポーチ.Maximum = New Decimal(New Integer() {100000, 0, 0, 0})
         Me.Numeric１階ポーチ.Tag = "4"
         '
         'Numeric１階ＯＨ
@@ -9488,27 +9502,39 @@ Partial Public Class maincad
         Me.Numeric１階ＯＨ.Location = New System.Drawing.Point(232, 19)
         Me.Numeric１階ＯＨ.Name = "Numeric１階ＯＨ"
         Me.Numeric１階ＯＨ.Size = New System.Drawing.Size(60, 19)
-        Me.Numeric１階ＯＨ.Tag = "2"
+        Me.Numeric１階ＯＨ.DecimalPlaces = 2
+        Me.Numeric１階ＯＨ.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
+        Me.Numeric１階ＯＨ.Maximum = New Decimal(New Integer() {100000, 0, 0, 0})
+        Me.Numeric１階ＯＨ.Tag = "3"
         '
         'Numeric１階ＢＡＬ
         '
         Me.Numeric１階ＢＡＬ.Location = New System.Drawing.Point(298, 19)
         Me.Numeric１階ＢＡＬ.Name = "Numeric１階ＢＡＬ"
         Me.Numeric１階ＢＡＬ.Size = New System.Drawing.Size(60, 19)
-        Me.Numeric１階ＢＡＬ.Tag = "1"
+        Me.Numeric１階ＢＡＬ.DecimalPlaces = 2
+        Me.Numeric１階ＢＡＬ.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
+        Me.Numeric１階ＢＡＬ.Maximum = New Decimal(New Integer() {100000, 0, 0, 0})
+        Me.Numeric１階ＢＡＬ.Tag = "2"
         '
         'Numeric１階小屋裏
         '
         Me.Numeric１階小屋裏.Location = New System.Drawing.Point(364, 19)
         Me.Numeric１階小屋裏.Name = "Numeric１階小屋裏"
         Me.Numeric１階小屋裏.Size = New System.Drawing.Size(60, 19)
-        Me.Numeric１階小屋裏.Tag = "3"
+        Me.Numeric１階小屋裏.DecimalPlaces = 2
+        Me.Numeric１階小屋裏.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
+        Me.Numeric１階小屋裏.Maximum = New Decimal(New Integer() {100000, 0, 0, 0})
+        Me.Numeric１階小屋裏.Tag = "1"
         '
         'Numeric１階床面積
         '
         Me.Numeric１階床面積.Location = New System.Drawing.Point(430, 19)
         Me.Numeric１階床面積.Name = "Numeric１階床面積"
         Me.Numeric１階床面積.Size = New System.Drawing.Size(60, 19)
+        Me.Numeric１階床面積.DecimalPlaces = 2
+        Me.Numeric１階床面積.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
+        Me.Numeric１階床面積.Maximum = New Decimal(New Integer() {100000, 0, 0, 0})
         '
         'Label算定方法５
         '
@@ -9698,24 +9724,36 @@ Partial Public Class maincad
         Me.Numeric３階考無床.Location = New System.Drawing.Point(6, 91)
         Me.Numeric３階考無床.Name = "Numeric３階考無床"
         Me.Numeric３階考無床.Size = New System.Drawing.Size(60, 19)
+        Me.Numeric３階考無床.DecimalPlaces = 2
+        Me.Numeric３階考無床.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
+        Me.Numeric３階考無床.Maximum = New Decimal(New Integer() {100000, 0, 0, 0})
         '
         'Numeric３階吹抜
         '
         Me.Numeric３階吹抜.Location = New System.Drawing.Point(72, 91)
         Me.Numeric３階吹抜.Name = "Numeric３階吹抜"
         Me.Numeric３階吹抜.Size = New System.Drawing.Size(60, 19)
+        Me.Numeric３階吹抜.DecimalPlaces = 2
+        Me.Numeric３階吹抜.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
+        Me.Numeric３階吹抜.Maximum = New Decimal(New Integer() {100000, 0, 0, 0})
         '
         'Numeric３階小屋裏
         '
         Me.Numeric３階小屋裏.Location = New System.Drawing.Point(138, 91)
         Me.Numeric３階小屋裏.Name = "Numeric３階小屋裏"
         Me.Numeric３階小屋裏.Size = New System.Drawing.Size(60, 19)
+        Me.Numeric３階小屋裏.DecimalPlaces = 2
+        Me.Numeric３階小屋裏.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
+        Me.Numeric３階小屋裏.Maximum = New Decimal(New Integer() {100000, 0, 0, 0})
         '
         'Numeric３階床面積
         '
         Me.Numeric３階床面積.Location = New System.Drawing.Point(204, 91)
         Me.Numeric３階床面積.Name = "Numeric３階床面積"
         Me.Numeric３階床面積.Size = New System.Drawing.Size(60, 19)
+        Me.Numeric３階床面積.DecimalPlaces = 2
+        Me.Numeric３階床面積.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
+        Me.Numeric３階床面積.Maximum = New Decimal(New Integer() {100000, 0, 0, 0})
         '
         'LabelＤＦ２階申請床
         '
@@ -9810,48 +9848,69 @@ Partial Public Class maincad
         Me.Numeric２階考無置換床.Location = New System.Drawing.Point(499, 116)
         Me.Numeric２階考無置換床.Name = "Numeric２階考無置換床"
         Me.Numeric２階考無置換床.Size = New System.Drawing.Size(60, 19)
-        Me.Numeric２階考無置換床.Tag = "9"
+        Me.Numeric２階考無置換床.DecimalPlaces = 2
+        Me.Numeric２階考無置換床.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
+        Me.Numeric２階考無置換床.Maximum = New Decimal(New Integer() {100000, 0, 0, 0})
+        Me.Numeric２階考無置換床.Tag = "12"
         '
         'Numeric２階考無床
         '
         Me.Numeric２階考無床.Location = New System.Drawing.Point(565, 116)
         Me.Numeric２階考無床.Name = "Numeric２階考無床"
         Me.Numeric２階考無床.Size = New System.Drawing.Size(60, 19)
-        Me.Numeric２階考無床.Tag = "8"
+        Me.Numeric２階考無床.DecimalPlaces = 2
+        Me.Numeric２階考無床.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
+        Me.Numeric２階考無床.Maximum = New Decimal(New Integer() {100000, 0, 0, 0})
+        Me.Numeric２階考無床.Tag = "11"
         '
         'Numeric２階吹抜
         '
         Me.Numeric２階吹抜.Location = New System.Drawing.Point(631, 116)
         Me.Numeric２階吹抜.Name = "Numeric２階吹抜"
         Me.Numeric２階吹抜.Size = New System.Drawing.Size(60, 19)
-        Me.Numeric２階吹抜.Tag = "7"
+        Me.Numeric２階吹抜.DecimalPlaces = 2
+        Me.Numeric２階吹抜.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
+        Me.Numeric２階吹抜.Maximum = New Decimal(New Integer() {100000, 0, 0, 0})
+        Me.Numeric２階吹抜.Tag = "10"
         '
         'Numeric２階ＯＨ
         '
         Me.Numeric２階ＯＨ.Location = New System.Drawing.Point(697, 116)
         Me.Numeric２階ＯＨ.Name = "Numeric２階ＯＨ"
         Me.Numeric２階ＯＨ.Size = New System.Drawing.Size(60, 19)
-        Me.Numeric２階ＯＨ.Tag = "11"
+        Me.Numeric２階ＯＨ.DecimalPlaces = 2
+        Me.Numeric２階ＯＨ.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
+        Me.Numeric２階ＯＨ.Maximum = New Decimal(New Integer() {100000, 0, 0, 0})
+        Me.Numeric２階ＯＨ.Tag = "9"
         '
         'Numeric２階ＢＡＬ
         '
         Me.Numeric２階ＢＡＬ.Location = New System.Drawing.Point(6, 141)
         Me.Numeric２階ＢＡＬ.Name = "Numeric２階ＢＡＬ"
         Me.Numeric２階ＢＡＬ.Size = New System.Drawing.Size(60, 19)
-        Me.Numeric２階ＢＡＬ.Tag = "12"
+        Me.Numeric２階ＢＡＬ.DecimalPlaces = 2
+        Me.Numeric２階ＢＡＬ.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
+        Me.Numeric２階ＢＡＬ.Maximum = New Decimal(New Integer() {100000, 0, 0, 0})
+        Me.Numeric２階ＢＡＬ.Tag = "8"
         '
         'Numeric２階小屋裏
         '
         Me.Numeric２階小屋裏.Location = New System.Drawing.Point(72, 141)
         Me.Numeric２階小屋裏.Name = "Numeric２階小屋裏"
         Me.Numeric２階小屋裏.Size = New System.Drawing.Size(60, 19)
-        Me.Numeric２階小屋裏.Tag = "10"
+        Me.Numeric２階小屋裏.DecimalPlaces = 2
+        Me.Numeric２階小屋裏.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
+        Me.Numeric２階小屋裏.Maximum = New Decimal(New Integer() {100000, 0, 0, 0})
+        Me.Numeric２階小屋裏.Tag = "7"
         '
         'Numeric２階床面積
         '
         Me.Numeric２階床面積.Location = New System.Drawing.Point(138, 141)
         Me.Numeric２階床面積.Name = "Numeric２階床面積"
         Me.Numeric２階床面積.Size = New System.Drawing.Size(60, 19)
+        Me.Numeric２階床面積.DecimalPlaces = 2
+        Me.Numeric２階床面積.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
+        Me.Numeric２階床面積.Maximum = New Decimal(New Integer() {100000, 0, 0, 0})
         '
         'LabelＤＦ１階申請床
         '
@@ -11628,7 +11687,7 @@ Partial Public Class maincad
         Me.RadioButton三角編集.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton三角編集.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton三角編集.Text = "三角編集"
-        Me.RadioButton三角編集.Tag = "78"
+        Me.RadioButton三角編集.Tag = "110"
         '
         'RadioButton計測
         '
@@ -11638,7 +11697,7 @@ Partial Public Class maincad
         Me.RadioButton計測.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton計測.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton計測.Text = "計測"
-        Me.RadioButton計測.Tag = "110"
+        Me.RadioButton計測.Tag = "111"
         '
         'Panel計測
         '
@@ -11698,7 +11757,7 @@ Partial Public Class maincad
         Me.Radio性能壁小窓.AutoSize = True
         Me.Radio性能壁小窓.Size = New System.Drawing.Size(80, 16)
         Me.Radio性能壁小窓.Text = "性能壁小窓"
-        Me.Radio性能壁小窓.Tag = "3"
+        Me.Radio性能壁小窓.Tag = "4"
         '
         'Radio性能壁腰中
         '
@@ -11707,7 +11766,7 @@ Partial Public Class maincad
         Me.Radio性能壁腰中.AutoSize = True
         Me.Radio性能壁腰中.Size = New System.Drawing.Size(80, 16)
         Me.Radio性能壁腰中.Text = "性能壁腰中"
-        Me.Radio性能壁腰中.Tag = "2"
+        Me.Radio性能壁腰中.Tag = "3"
         '
         'Radio性能壁腰大
         '
@@ -11716,7 +11775,7 @@ Partial Public Class maincad
         Me.Radio性能壁腰大.AutoSize = True
         Me.Radio性能壁腰大.Size = New System.Drawing.Size(80, 16)
         Me.Radio性能壁腰大.Text = "性能壁腰大"
-        Me.Radio性能壁腰大.Tag = "4"
+        Me.Radio性能壁腰大.Tag = "2"
         '
         'Radio性能壁掃出
         '
@@ -11760,7 +11819,7 @@ Partial Public Class maincad
         Me.RadioButton選択2.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton選択2.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton選択2.Text = "選択2"
-        Me.RadioButton選択2.Tag = "111"
+        Me.RadioButton選択2.Tag = "112"
         '
         'AUTO開くToolStripMenuItem
         '
@@ -12294,12 +12353,18 @@ Partial Public Class maincad
         Me.Numeric３階壁率面積右.Location = New System.Drawing.Point(312, 19)
         Me.Numeric３階壁率面積右.Name = "Numeric３階壁率面積右"
         Me.Numeric３階壁率面積右.Size = New System.Drawing.Size(60, 19)
+        Me.Numeric３階壁率面積右.DecimalPlaces = 2
+        Me.Numeric３階壁率面積右.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
+        Me.Numeric３階壁率面積右.Maximum = New Decimal(New Integer() {100000, 0, 0, 0})
         '
         'Numeric３階壁率面積左
         '
         Me.Numeric３階壁率面積左.Location = New System.Drawing.Point(6, 44)
         Me.Numeric３階壁率面積左.Name = "Numeric３階壁率面積左"
         Me.Numeric３階壁率面積左.Size = New System.Drawing.Size(60, 19)
+        Me.Numeric３階壁率面積左.DecimalPlaces = 2
+        Me.Numeric３階壁率面積左.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
+        Me.Numeric３階壁率面積左.Maximum = New Decimal(New Integer() {100000, 0, 0, 0})
         '
         'Label３階壁率面積下
         '
@@ -12338,12 +12403,18 @@ Partial Public Class maincad
         Me.Numeric３階壁率面積下.Location = New System.Drawing.Point(72, 69)
         Me.Numeric３階壁率面積下.Name = "Numeric３階壁率面積下"
         Me.Numeric３階壁率面積下.Size = New System.Drawing.Size(60, 19)
+        Me.Numeric３階壁率面積下.DecimalPlaces = 2
+        Me.Numeric３階壁率面積下.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
+        Me.Numeric３階壁率面積下.Maximum = New Decimal(New Integer() {100000, 0, 0, 0})
         '
         'Numeric３階壁率面積上
         '
         Me.Numeric３階壁率面積上.Location = New System.Drawing.Point(138, 69)
         Me.Numeric３階壁率面積上.Name = "Numeric３階壁率面積上"
         Me.Numeric３階壁率面積上.Size = New System.Drawing.Size(60, 19)
+        Me.Numeric３階壁率面積上.DecimalPlaces = 2
+        Me.Numeric３階壁率面積上.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
+        Me.Numeric３階壁率面積上.Maximum = New Decimal(New Integer() {100000, 0, 0, 0})
         '
         'Group壁率比面積２階
         '
@@ -12401,12 +12472,18 @@ Partial Public Class maincad
         Me.Numeric２階壁率面積右.Location = New System.Drawing.Point(312, 19)
         Me.Numeric２階壁率面積右.Name = "Numeric２階壁率面積右"
         Me.Numeric２階壁率面積右.Size = New System.Drawing.Size(60, 19)
+        Me.Numeric２階壁率面積右.DecimalPlaces = 2
+        Me.Numeric２階壁率面積右.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
+        Me.Numeric２階壁率面積右.Maximum = New Decimal(New Integer() {100000, 0, 0, 0})
         '
         'Numeric２階壁率面積左
         '
         Me.Numeric２階壁率面積左.Location = New System.Drawing.Point(6, 44)
         Me.Numeric２階壁率面積左.Name = "Numeric２階壁率面積左"
         Me.Numeric２階壁率面積左.Size = New System.Drawing.Size(60, 19)
+        Me.Numeric２階壁率面積左.DecimalPlaces = 2
+        Me.Numeric２階壁率面積左.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
+        Me.Numeric２階壁率面積左.Maximum = New Decimal(New Integer() {100000, 0, 0, 0})
         '
         'Label２階壁率面積下
         '
@@ -12445,12 +12522,18 @@ Partial Public Class maincad
         Me.Numeric２階壁率面積下.Location = New System.Drawing.Point(6, 69)
         Me.Numeric２階壁率面積下.Name = "Numeric２階壁率面積下"
         Me.Numeric２階壁率面積下.Size = New System.Drawing.Size(60, 19)
+        Me.Numeric２階壁率面積下.DecimalPlaces = 2
+        Me.Numeric２階壁率面積下.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
+        Me.Numeric２階壁率面積下.Maximum = New Decimal(New Integer() {100000, 0, 0, 0})
         '
         'Numeric２階壁率面積上
         '
         Me.Numeric２階壁率面積上.Location = New System.Drawing.Point(72, 69)
         Me.Numeric２階壁率面積上.Name = "Numeric２階壁率面積上"
         Me.Numeric２階壁率面積上.Size = New System.Drawing.Size(60, 19)
+        Me.Numeric２階壁率面積上.DecimalPlaces = 2
+        Me.Numeric２階壁率面積上.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
+        Me.Numeric２階壁率面積上.Maximum = New Decimal(New Integer() {100000, 0, 0, 0})
         '
         'Group壁率比面積１階
         '
@@ -12509,12 +12592,18 @@ Partial Public Class maincad
         Me.Numeric１階壁率面積右.Location = New System.Drawing.Point(312, 19)
         Me.Numeric１階壁率面積右.Name = "Numeric１階壁率面積右"
         Me.Numeric１階壁率面積右.Size = New System.Drawing.Size(60, 19)
+        Me.Numeric１階壁率面積右.DecimalPlaces = 2
+        Me.Numeric１階壁率面積右.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
+        Me.Numeric１階壁率面積右.Maximum = New Decimal(New Integer() {100000, 0, 0, 0})
         '
         'Numeric１階壁率面積左
         '
         Me.Numeric１階壁率面積左.Location = New System.Drawing.Point(6, 44)
         Me.Numeric１階壁率面積左.Name = "Numeric１階壁率面積左"
         Me.Numeric１階壁率面積左.Size = New System.Drawing.Size(60, 19)
+        Me.Numeric１階壁率面積左.DecimalPlaces = 2
+        Me.Numeric１階壁率面積左.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
+        Me.Numeric１階壁率面積左.Maximum = New Decimal(New Integer() {100000, 0, 0, 0})
         '
         'Label１階壁率面積下
         '
@@ -12553,12 +12642,18 @@ Partial Public Class maincad
         Me.Numeric１階壁率面積下.Location = New System.Drawing.Point(6, 69)
         Me.Numeric１階壁率面積下.Name = "Numeric１階壁率面積下"
         Me.Numeric１階壁率面積下.Size = New System.Drawing.Size(60, 19)
+        Me.Numeric１階壁率面積下.DecimalPlaces = 2
+        Me.Numeric１階壁率面積下.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
+        Me.Numeric１階壁率面積下.Maximum = New Decimal(New Integer() {100000, 0, 0, 0})
         '
         'Numeric１階壁率面積上
         '
         Me.Numeric１階壁率面積上.Location = New System.Drawing.Point(72, 69)
         Me.Numeric１階壁率面積上.Name = "Numeric１階壁率面積上"
         Me.Numeric１階壁率面積上.Size = New System.Drawing.Size(60, 19)
+        Me.Numeric１階壁率面積上.DecimalPlaces = 2
+        Me.Numeric１階壁率面積上.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
+        Me.Numeric１階壁率面積上.Maximum = New Decimal(New Integer() {100000, 0, 0, 0})
         '
         'Label17
         '
@@ -12606,7 +12701,7 @@ Partial Public Class maincad
         Me.RadioButton内壁ライン.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton内壁ライン.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton内壁ライン.Text = "内壁ライン"
-        Me.RadioButton内壁ライン.Tag = "112"
+        Me.RadioButton内壁ライン.Tag = "125"
         '
         'RadioButton外壁ライン
         '
@@ -12616,7 +12711,7 @@ Partial Public Class maincad
         Me.RadioButton外壁ライン.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton外壁ライン.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton外壁ライン.Text = "外壁ライン"
-        Me.RadioButton外壁ライン.Tag = "120"
+        Me.RadioButton外壁ライン.Tag = "124"
         '
         'RadioButton小屋裏ライン
         '
@@ -12626,7 +12721,7 @@ Partial Public Class maincad
         Me.RadioButton小屋裏ライン.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton小屋裏ライン.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton小屋裏ライン.Text = "小屋裏ライン"
-        Me.RadioButton小屋裏ライン.Tag = "121"
+        Me.RadioButton小屋裏ライン.Tag = "123"
         '
         'RadioButtonバルライン
         '
@@ -12646,7 +12741,7 @@ Partial Public Class maincad
         Me.RadioButton屋根ライン.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton屋根ライン.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton屋根ライン.Text = "屋根ライン"
-        Me.RadioButton屋根ライン.Tag = "123"
+        Me.RadioButton屋根ライン.Tag = "121"
         '
         'RadioButton床面積ライン
         '
@@ -12656,7 +12751,7 @@ Partial Public Class maincad
         Me.RadioButton床面積ライン.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton床面積ライン.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton床面積ライン.Text = "床面積ライン"
-        Me.RadioButton床面積ライン.Tag = "124"
+        Me.RadioButton床面積ライン.Tag = "120"
         '
         'ToolStripＲ階
         '
@@ -12725,6 +12820,7 @@ Partial Public Class maincad
         Me.Panel詳細建物重量.Controls.Add(Me.GroupBox64)
         Me.Panel詳細建物重量.Controls.Add(Me.GroupBox65)
         Me.Panel詳細建物重量.Controls.Add(Me.GroupBox126)
+        Me.Panel詳細建物重量.Controls.Add(Me.GroupBox125)
         Me.Panel詳細建物重量.Controls.Add(Me.GroupBox112)
         Me.Panel詳細建物重量.Controls.Add(Me.GroupBox113)
         Me.Panel詳細建物重量.Controls.Add(Me.Group建物軒勾配)
@@ -12736,7 +12832,7 @@ Partial Public Class maincad
         Me.Panel詳細建物重量.Controls.Add(Me.Group屋根重量2)
         Me.Panel詳細建物重量.Location = New System.Drawing.Point(3, 3)
         Me.Panel詳細建物重量.Name = "Panel詳細建物重量"
-        Me.Panel詳細建物重量.Size = New System.Drawing.Size(804, 4758)
+        Me.Panel詳細建物重量.Size = New System.Drawing.Size(804, 4958)
         Me.Panel詳細建物重量.AutoScroll = True
         '
         'Group布基礎重量
@@ -16214,7 +16310,7 @@ Partial Public Class maincad
         Me.RadioButton境界線.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton境界線.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton境界線.Text = "境界線"
-        Me.RadioButton境界線.Tag = "125"
+        Me.RadioButton境界線.Tag = "300"
         '
         '床剛性一覧表ToolStripMenuItem
         '
@@ -18832,13 +18928,6 @@ Partial Public Class maincad
         Me.Panel簡易建物重量.Controls.Add(Me.Group簡１屋根)
         Me.Panel簡易建物重量.Controls.Add(Me.Group簡２バ)
         Me.Panel簡易建物重量.Controls.Add(Me.GroupBox84)
-        Me.Panel簡易建物重量.Controls.Add(Me.Group柱負担5)
-        Me.Panel簡易建物重量.Controls.Add(Me.Group柱負担4)
-        Me.Panel簡易建物重量.Controls.Add(Me.Group柱負担3)
-        Me.Panel簡易建物重量.Controls.Add(Me.Group柱負担2)
-        Me.Panel簡易建物重量.Controls.Add(Me.Group柱負担1)
-        Me.Panel簡易建物重量.Controls.Add(Me.Group柱負担入力２階)
-        Me.Panel簡易建物重量.Controls.Add(Me.Group柱負担入力１階)
         Me.Panel簡易建物重量.Controls.Add(Me.GroupBox77)
         Me.Panel簡易建物重量.Controls.Add(Me.GroupBox76)
         Me.Panel簡易建物重量.Controls.Add(Me.GroupBox81)
@@ -18867,8 +18956,6 @@ Partial Public Class maincad
         Me.Panel簡易建物重量.Controls.Add(Me.GroupBox110)
         Me.Panel簡易建物重量.Controls.Add(Me.GroupBox120)
         Me.Panel簡易建物重量.Controls.Add(Me.Group２階床物置)
-        Me.Panel簡易建物重量.Controls.Add(Me.Group詳細柱負担1)
-        Me.Panel簡易建物重量.Controls.Add(Me.GroupBox125)
         Me.Panel簡易建物重量.Controls.Add(Me.GroupBox114)
         Me.Panel簡易建物重量.Controls.Add(Me.Group簡易建物軒勾配)
         Me.Panel簡易建物重量.Controls.Add(Me.GroupBox92)
@@ -18876,7 +18963,7 @@ Partial Public Class maincad
         Me.Panel簡易建物重量.Controls.Add(Me.GroupBox121)
         Me.Panel簡易建物重量.Location = New System.Drawing.Point(3, 3)
         Me.Panel簡易建物重量.Name = "Panel簡易建物重量"
-        Me.Panel簡易建物重量.Size = New System.Drawing.Size(804, 4869)
+        Me.Panel簡易建物重量.Size = New System.Drawing.Size(804, 4488)
         Me.Panel簡易建物重量.AutoScroll = True
         '
         'Text簡Ｒ積雪荷重
@@ -20965,28 +21052,28 @@ Partial Public Class maincad
         '
         'Group柱負担5
         '
-        Me.Group柱負担5.Location = New System.Drawing.Point(241, 995)
+        Me.Group柱負担5.Location = New System.Drawing.Point(3, 3)
         Me.Group柱負担5.Name = "Group柱負担5"
         Me.Group柱負担5.Size = New System.Drawing.Size(60, 40)
         Me.Group柱負担5.Text = "柱負担5"
         '
         'Group柱負担4
         '
-        Me.Group柱負担4.Location = New System.Drawing.Point(307, 995)
+        Me.Group柱負担4.Location = New System.Drawing.Point(69, 3)
         Me.Group柱負担4.Name = "Group柱負担4"
         Me.Group柱負担4.Size = New System.Drawing.Size(60, 40)
         Me.Group柱負担4.Text = "柱負担4"
         '
         'Group柱負担3
         '
-        Me.Group柱負担3.Location = New System.Drawing.Point(373, 995)
+        Me.Group柱負担3.Location = New System.Drawing.Point(135, 3)
         Me.Group柱負担3.Name = "Group柱負担3"
         Me.Group柱負担3.Size = New System.Drawing.Size(60, 40)
         Me.Group柱負担3.Text = "柱負担3"
         '
         'Group柱負担2
         '
-        Me.Group柱負担2.Location = New System.Drawing.Point(439, 995)
+        Me.Group柱負担2.Location = New System.Drawing.Point(201, 3)
         Me.Group柱負担2.Name = "Group柱負担2"
         Me.Group柱負担2.Size = New System.Drawing.Size(60, 40)
         Me.Group柱負担2.Text = "柱負担2"
@@ -21000,7 +21087,7 @@ Partial Public Class maincad
         Me.Group柱負担1.Controls.Add(Me.Label463)
         Me.Group柱負担1.Controls.Add(Me.Label462)
         Me.Group柱負担1.Controls.Add(Me.Label461)
-        Me.Group柱負担1.Location = New System.Drawing.Point(3, 1041)
+        Me.Group柱負担1.Location = New System.Drawing.Point(267, 3)
         Me.Group柱負担1.Name = "Group柱負担1"
         Me.Group柱負担1.Size = New System.Drawing.Size(327, 68)
         Me.Group柱負担1.Text = "柱負担1"
@@ -21405,7 +21492,7 @@ Partial Public Class maincad
         Me.Group柱負担入力２階.Controls.Add(Me.Text柱負担せん断力)
         Me.Group柱負担入力２階.Controls.Add(Me.Text柱負担屋根荷重)
         Me.Group柱負担入力２階.Controls.Add(Me.Label314)
-        Me.Group柱負担入力２階.Location = New System.Drawing.Point(336, 1041)
+        Me.Group柱負担入力２階.Location = New System.Drawing.Point(3, 77)
         Me.Group柱負担入力２階.Name = "Group柱負担入力２階"
         Me.Group柱負担入力２階.Size = New System.Drawing.Size(342, 71)
         Me.Group柱負担入力２階.Text = "柱負担入力２階"
@@ -21472,7 +21559,7 @@ Partial Public Class maincad
         Me.Group柱負担入力１階.Controls.Add(Me.Text柱負担太陽Ｐ荷重)
         Me.Group柱負担入力１階.Controls.Add(Me.Label447)
         Me.Group柱負担入力１階.Controls.Add(Me.Label448)
-        Me.Group柱負担入力１階.Location = New System.Drawing.Point(3, 1118)
+        Me.Group柱負担入力１階.Location = New System.Drawing.Point(351, 77)
         Me.Group柱負担入力１階.Name = "Group柱負担入力１階"
         Me.Group柱負担入力１階.Size = New System.Drawing.Size(342, 89)
         Me.Group柱負担入力１階.Text = "柱負担入力１階"
@@ -21841,7 +21928,7 @@ Partial Public Class maincad
         Me.GroupBox77.Controls.Add(Me.Label611)
         Me.GroupBox77.Controls.Add(Me.Text柱負担１階dcl)
         Me.GroupBox77.Controls.Add(Me.Text柱負担１階dc)
-        Me.GroupBox77.Location = New System.Drawing.Point(351, 1118)
+        Me.GroupBox77.Location = New System.Drawing.Point(241, 995)
         Me.GroupBox77.Name = "GroupBox77"
         Me.GroupBox77.Size = New System.Drawing.Size(342, 96)
         Me.GroupBox77.Text = "GroupBox77"
@@ -21945,7 +22032,7 @@ Partial Public Class maincad
         Me.GroupBox76.Controls.Add(Me.Label柱負担１径１階l5270)
         Me.GroupBox76.Controls.Add(Me.Label608)
         Me.GroupBox76.Controls.Add(Me.Label609)
-        Me.GroupBox76.Location = New System.Drawing.Point(3, 1220)
+        Me.GroupBox76.Location = New System.Drawing.Point(3, 1097)
         Me.GroupBox76.Name = "GroupBox76"
         Me.GroupBox76.Size = New System.Drawing.Size(382, 129)
         Me.GroupBox76.Text = "GroupBox76"
@@ -22306,7 +22393,7 @@ Partial Public Class maincad
         Me.GroupBox81.Controls.Add(Me.Label柱負担２径２階l52703)
         Me.GroupBox81.Controls.Add(Me.Label柱負担２径２階l52702)
         Me.GroupBox81.Controls.Add(Me.Label柱負担２径２階l52701)
-        Me.GroupBox81.Location = New System.Drawing.Point(391, 1220)
+        Me.GroupBox81.Location = New System.Drawing.Point(391, 1097)
         Me.GroupBox81.Name = "GroupBox81"
         Me.GroupBox81.Size = New System.Drawing.Size(342, 183)
         Me.GroupBox81.Text = "GroupBox81"
@@ -22520,7 +22607,7 @@ Partial Public Class maincad
         Me.GroupBox80.Controls.Add(Me.Label柱負担２径１階l52703)
         Me.GroupBox80.Controls.Add(Me.Label柱負担２径１階l52702)
         Me.GroupBox80.Controls.Add(Me.Label柱負担２径１階l52701)
-        Me.GroupBox80.Location = New System.Drawing.Point(3, 1409)
+        Me.GroupBox80.Location = New System.Drawing.Point(3, 1286)
         Me.GroupBox80.Name = "GroupBox80"
         Me.GroupBox80.Size = New System.Drawing.Size(342, 183)
         Me.GroupBox80.Text = "GroupBox80"
@@ -22734,7 +22821,7 @@ Partial Public Class maincad
         Me.GroupBox79.Controls.Add(Me.Label622)
         Me.GroupBox79.Controls.Add(Me.Label623)
         Me.GroupBox79.Controls.Add(Me.Label624)
-        Me.GroupBox79.Location = New System.Drawing.Point(351, 1409)
+        Me.GroupBox79.Location = New System.Drawing.Point(351, 1286)
         Me.GroupBox79.Name = "GroupBox79"
         Me.GroupBox79.Size = New System.Drawing.Size(387, 171)
         Me.GroupBox79.Text = "GroupBox79"
@@ -22930,7 +23017,7 @@ Partial Public Class maincad
         Me.GroupBox78.Controls.Add(Me.Label549)
         Me.GroupBox78.Controls.Add(Me.Label541)
         Me.GroupBox78.Controls.Add(Me.Label532)
-        Me.GroupBox78.Location = New System.Drawing.Point(3, 1598)
+        Me.GroupBox78.Location = New System.Drawing.Point(3, 1475)
         Me.GroupBox78.Name = "GroupBox78"
         Me.GroupBox78.Size = New System.Drawing.Size(387, 171)
         Me.GroupBox78.Text = "GroupBox78"
@@ -23144,7 +23231,7 @@ Partial Public Class maincad
         Me.GroupBox82.Controls.Add(Me.Label616)
         Me.GroupBox82.Controls.Add(Me.Label630)
         Me.GroupBox82.Controls.Add(Me.Label631)
-        Me.GroupBox82.Location = New System.Drawing.Point(3, 1775)
+        Me.GroupBox82.Location = New System.Drawing.Point(3, 1652)
         Me.GroupBox82.Name = "GroupBox82"
         Me.GroupBox82.Size = New System.Drawing.Size(792, 170)
         Me.GroupBox82.Text = "GroupBox82"
@@ -23494,7 +23581,7 @@ Partial Public Class maincad
         Me.GroupBox88.Controls.Add(Me.Label730)
         Me.GroupBox88.Controls.Add(Me.Label731)
         Me.GroupBox88.Controls.Add(Me.Label732)
-        Me.GroupBox88.Location = New System.Drawing.Point(3, 1951)
+        Me.GroupBox88.Location = New System.Drawing.Point(3, 1828)
         Me.GroupBox88.Name = "GroupBox88"
         Me.GroupBox88.Size = New System.Drawing.Size(792, 170)
         Me.GroupBox88.Text = "GroupBox88"
@@ -23844,7 +23931,7 @@ Partial Public Class maincad
         Me.GroupBox87.Controls.Add(Me.Label704)
         Me.GroupBox87.Controls.Add(Me.Label705)
         Me.GroupBox87.Controls.Add(Me.Label706)
-        Me.GroupBox87.Location = New System.Drawing.Point(3, 2127)
+        Me.GroupBox87.Location = New System.Drawing.Point(3, 2004)
         Me.GroupBox87.Name = "GroupBox87"
         Me.GroupBox87.Size = New System.Drawing.Size(792, 170)
         Me.GroupBox87.Text = "GroupBox87"
@@ -24194,7 +24281,7 @@ Partial Public Class maincad
         Me.GroupBox86.Controls.Add(Me.Label678)
         Me.GroupBox86.Controls.Add(Me.Label679)
         Me.GroupBox86.Controls.Add(Me.Label680)
-        Me.GroupBox86.Location = New System.Drawing.Point(3, 2303)
+        Me.GroupBox86.Location = New System.Drawing.Point(3, 2180)
         Me.GroupBox86.Name = "GroupBox86"
         Me.GroupBox86.Size = New System.Drawing.Size(792, 170)
         Me.GroupBox86.Text = "GroupBox86"
@@ -24532,7 +24619,7 @@ Partial Public Class maincad
         Me.GroupBox99.Controls.Add(Me.Label柱負担３径２階内任1座背3)
         Me.GroupBox99.Controls.Add(Me.Label柱負担３径２階内120座背3)
         Me.GroupBox99.Controls.Add(Me.Label柱負担３径２階内105座背3)
-        Me.GroupBox99.Location = New System.Drawing.Point(3, 2479)
+        Me.GroupBox99.Location = New System.Drawing.Point(3, 2356)
         Me.GroupBox99.Name = "GroupBox99"
         Me.GroupBox99.Size = New System.Drawing.Size(792, 129)
         Me.GroupBox99.Text = "GroupBox99"
@@ -24800,7 +24887,7 @@ Partial Public Class maincad
         Me.GroupBox98.Controls.Add(Me.Label柱負担３径２階内任1座背2)
         Me.GroupBox98.Controls.Add(Me.Label柱負担３径２階内120座背2)
         Me.GroupBox98.Controls.Add(Me.Label柱負担３径２階内105座背2)
-        Me.GroupBox98.Location = New System.Drawing.Point(3, 2614)
+        Me.GroupBox98.Location = New System.Drawing.Point(3, 2491)
         Me.GroupBox98.Name = "GroupBox98"
         Me.GroupBox98.Size = New System.Drawing.Size(792, 129)
         Me.GroupBox98.Text = "GroupBox98"
@@ -25068,7 +25155,7 @@ Partial Public Class maincad
         Me.GroupBox94.Controls.Add(Me.Label柱負担３径２階内任1座背1)
         Me.GroupBox94.Controls.Add(Me.Label柱負担３径２階内120座背1)
         Me.GroupBox94.Controls.Add(Me.Label柱負担３径２階内105座背1)
-        Me.GroupBox94.Location = New System.Drawing.Point(3, 2749)
+        Me.GroupBox94.Location = New System.Drawing.Point(3, 2626)
         Me.GroupBox94.Name = "GroupBox94"
         Me.GroupBox94.Size = New System.Drawing.Size(792, 129)
         Me.GroupBox94.Text = "GroupBox94"
@@ -25336,7 +25423,7 @@ Partial Public Class maincad
         Me.GroupBox91.Controls.Add(Me.Label柱負担３径２階外任1座背3)
         Me.GroupBox91.Controls.Add(Me.Label柱負担３径２階外120座背3)
         Me.GroupBox91.Controls.Add(Me.Label柱負担３径２階外105座背3)
-        Me.GroupBox91.Location = New System.Drawing.Point(3, 2884)
+        Me.GroupBox91.Location = New System.Drawing.Point(3, 2761)
         Me.GroupBox91.Name = "GroupBox91"
         Me.GroupBox91.Size = New System.Drawing.Size(792, 129)
         Me.GroupBox91.Text = "GroupBox91"
@@ -25604,7 +25691,7 @@ Partial Public Class maincad
         Me.GroupBox90.Controls.Add(Me.Label柱負担３径２階外任1座背2)
         Me.GroupBox90.Controls.Add(Me.Label柱負担３径２階外120座背2)
         Me.GroupBox90.Controls.Add(Me.Label柱負担３径２階外105座背2)
-        Me.GroupBox90.Location = New System.Drawing.Point(3, 3019)
+        Me.GroupBox90.Location = New System.Drawing.Point(3, 2896)
         Me.GroupBox90.Name = "GroupBox90"
         Me.GroupBox90.Size = New System.Drawing.Size(792, 129)
         Me.GroupBox90.Text = "GroupBox90"
@@ -25872,7 +25959,7 @@ Partial Public Class maincad
         Me.GroupBox89.Controls.Add(Me.Label柱負担３径２階外任1座背1)
         Me.GroupBox89.Controls.Add(Me.Label柱負担３径２階外120座背1)
         Me.GroupBox89.Controls.Add(Me.Label柱負担３径２階外105座背1)
-        Me.GroupBox89.Location = New System.Drawing.Point(3, 3154)
+        Me.GroupBox89.Location = New System.Drawing.Point(3, 3031)
         Me.GroupBox89.Name = "GroupBox89"
         Me.GroupBox89.Size = New System.Drawing.Size(792, 129)
         Me.GroupBox89.Text = "GroupBox89"
@@ -26140,7 +26227,7 @@ Partial Public Class maincad
         Me.GroupBox106.Controls.Add(Me.Label柱負担３径１階内任1座背3)
         Me.GroupBox106.Controls.Add(Me.Label柱負担３径１階内120座背3)
         Me.GroupBox106.Controls.Add(Me.Label柱負担３径１階内105座背3)
-        Me.GroupBox106.Location = New System.Drawing.Point(3, 3289)
+        Me.GroupBox106.Location = New System.Drawing.Point(3, 3166)
         Me.GroupBox106.Name = "GroupBox106"
         Me.GroupBox106.Size = New System.Drawing.Size(792, 129)
         Me.GroupBox106.Text = "GroupBox106"
@@ -26408,7 +26495,7 @@ Partial Public Class maincad
         Me.GroupBox105.Controls.Add(Me.Label柱負担３径１階内任1座背2)
         Me.GroupBox105.Controls.Add(Me.Label柱負担３径１階内120座背2)
         Me.GroupBox105.Controls.Add(Me.Label柱負担３径１階内105座背2)
-        Me.GroupBox105.Location = New System.Drawing.Point(3, 3424)
+        Me.GroupBox105.Location = New System.Drawing.Point(3, 3301)
         Me.GroupBox105.Name = "GroupBox105"
         Me.GroupBox105.Size = New System.Drawing.Size(792, 129)
         Me.GroupBox105.Text = "GroupBox105"
@@ -26676,7 +26763,7 @@ Partial Public Class maincad
         Me.GroupBox104.Controls.Add(Me.Label柱負担３径１階内任1座背1)
         Me.GroupBox104.Controls.Add(Me.Label柱負担３径１階内120座背1)
         Me.GroupBox104.Controls.Add(Me.Label柱負担３径１階内105座背1)
-        Me.GroupBox104.Location = New System.Drawing.Point(3, 3559)
+        Me.GroupBox104.Location = New System.Drawing.Point(3, 3436)
         Me.GroupBox104.Name = "GroupBox104"
         Me.GroupBox104.Size = New System.Drawing.Size(792, 129)
         Me.GroupBox104.Text = "GroupBox104"
@@ -26944,7 +27031,7 @@ Partial Public Class maincad
         Me.GroupBox102.Controls.Add(Me.Label柱負担３径１階外任1座背3)
         Me.GroupBox102.Controls.Add(Me.Label柱負担３径１階外120座背3)
         Me.GroupBox102.Controls.Add(Me.Label柱負担３径１階外105座背3)
-        Me.GroupBox102.Location = New System.Drawing.Point(3, 3694)
+        Me.GroupBox102.Location = New System.Drawing.Point(3, 3571)
         Me.GroupBox102.Name = "GroupBox102"
         Me.GroupBox102.Size = New System.Drawing.Size(792, 129)
         Me.GroupBox102.Text = "GroupBox102"
@@ -27212,7 +27299,7 @@ Partial Public Class maincad
         Me.GroupBox101.Controls.Add(Me.Label柱負担３径１階外任1座背2)
         Me.GroupBox101.Controls.Add(Me.Label柱負担３径１階外120座背2)
         Me.GroupBox101.Controls.Add(Me.Label柱負担３径１階外105座背2)
-        Me.GroupBox101.Location = New System.Drawing.Point(3, 3829)
+        Me.GroupBox101.Location = New System.Drawing.Point(3, 3706)
         Me.GroupBox101.Name = "GroupBox101"
         Me.GroupBox101.Size = New System.Drawing.Size(792, 129)
         Me.GroupBox101.Text = "GroupBox101"
@@ -27848,7 +27935,7 @@ Partial Public Class maincad
         Me.GroupBox85.Controls.Add(Me.Label635)
         Me.GroupBox85.Controls.Add(Me.Label636)
         Me.GroupBox85.Controls.Add(Me.Button簡易重量数値計算)
-        Me.GroupBox85.Location = New System.Drawing.Point(3, 3964)
+        Me.GroupBox85.Location = New System.Drawing.Point(3, 3841)
         Me.GroupBox85.Name = "GroupBox85"
         Me.GroupBox85.Size = New System.Drawing.Size(380, 75)
         Me.GroupBox85.Text = "GroupBox85"
@@ -27919,7 +28006,7 @@ Partial Public Class maincad
         Me.GroupBox107.Controls.Add(Me.Label簡易重量壁断熱荷重２階)
         Me.GroupBox107.Controls.Add(Me.Label簡易重量外壁荷重２階)
         Me.GroupBox107.Controls.Add(Me.Label648)
-        Me.GroupBox107.Location = New System.Drawing.Point(389, 3964)
+        Me.GroupBox107.Location = New System.Drawing.Point(389, 3841)
         Me.GroupBox107.Name = "GroupBox107"
         Me.GroupBox107.Size = New System.Drawing.Size(296, 57)
         Me.GroupBox107.Text = "GroupBox107"
@@ -27992,7 +28079,7 @@ Partial Public Class maincad
         Me.GroupBox108.Controls.Add(Me.Label689)
         Me.GroupBox108.Controls.Add(Me.Label690)
         Me.GroupBox108.Controls.Add(Me.Label691)
-        Me.GroupBox108.Location = New System.Drawing.Point(3, 4045)
+        Me.GroupBox108.Location = New System.Drawing.Point(3, 3922)
         Me.GroupBox108.Name = "GroupBox108"
         Me.GroupBox108.Size = New System.Drawing.Size(756, 116)
         Me.GroupBox108.Text = "GroupBox108"
@@ -28263,7 +28350,7 @@ Partial Public Class maincad
         Me.GroupBox109.Controls.Add(Me.Label694)
         Me.GroupBox109.Controls.Add(Me.Text簡易重量屋根荷重)
         Me.GroupBox109.Controls.Add(Me.Label695)
-        Me.GroupBox109.Location = New System.Drawing.Point(3, 4167)
+        Me.GroupBox109.Location = New System.Drawing.Point(3, 4044)
         Me.GroupBox109.Name = "GroupBox109"
         Me.GroupBox109.Size = New System.Drawing.Size(342, 71)
         Me.GroupBox109.Text = "GroupBox109"
@@ -28346,7 +28433,7 @@ Partial Public Class maincad
         Me.GroupBox110.Controls.Add(Me.Label639)
         Me.GroupBox110.Controls.Add(Me.Text外壁仕上重量15)
         Me.GroupBox110.Controls.Add(Me.Label638)
-        Me.GroupBox110.Location = New System.Drawing.Point(351, 4167)
+        Me.GroupBox110.Location = New System.Drawing.Point(351, 4044)
         Me.GroupBox110.Name = "GroupBox110"
         Me.GroupBox110.Size = New System.Drawing.Size(377, 154)
         Me.GroupBox110.Text = "GroupBox110"
@@ -29798,7 +29885,7 @@ Partial Public Class maincad
         '
         'GroupBox120
         '
-        Me.GroupBox120.Location = New System.Drawing.Point(734, 4167)
+        Me.GroupBox120.Location = New System.Drawing.Point(734, 4044)
         Me.GroupBox120.Name = "GroupBox120"
         Me.GroupBox120.Size = New System.Drawing.Size(60, 40)
         Me.GroupBox120.Text = "GroupBox120"
@@ -29809,7 +29896,7 @@ Partial Public Class maincad
         Me.Group２階床物置.Controls.Add(Me.Label711)
         Me.Group２階床物置.Controls.Add(Me.Text簡１小屋面積2)
         Me.Group２階床物置.Controls.Add(Me.Label733)
-        Me.Group２階床物置.Location = New System.Drawing.Point(3, 4327)
+        Me.Group２階床物置.Location = New System.Drawing.Point(3, 4204)
         Me.Group２階床物置.Name = "Group２階床物置"
         Me.Group２階床物置.Size = New System.Drawing.Size(276, 46)
         Me.Group２階床物置.Text = "２階床物置"
@@ -29850,7 +29937,7 @@ Partial Public Class maincad
         Me.Group詳細柱負担1.Controls.Add(Me.Label763)
         Me.Group詳細柱負担1.Controls.Add(Me.Label762)
         Me.Group詳細柱負担1.Controls.Add(Me.Label759)
-        Me.Group詳細柱負担1.Location = New System.Drawing.Point(285, 4327)
+        Me.Group詳細柱負担1.Location = New System.Drawing.Point(3, 172)
         Me.Group詳細柱負担1.Name = "Group詳細柱負担1"
         Me.Group詳細柱負担1.Size = New System.Drawing.Size(342, 57)
         Me.Group詳細柱負担1.Text = "詳細柱負担1"
@@ -29991,7 +30078,7 @@ Partial Public Class maincad
         Me.GroupBox125.Controls.Add(Me.Check柱負担5印刷)
         Me.GroupBox125.Controls.Add(Me.Check柱負担4印刷)
         Me.GroupBox125.Controls.Add(Me.Check柱負担3印刷)
-        Me.GroupBox125.Location = New System.Drawing.Point(3, 4390)
+        Me.GroupBox125.Location = New System.Drawing.Point(3, 3775)
         Me.GroupBox125.Name = "GroupBox125"
         Me.GroupBox125.Size = New System.Drawing.Size(778, 216)
         Me.GroupBox125.Text = "GroupBox125"
@@ -30583,6 +30670,9 @@ Partial Public Class maincad
         Me.Numeric２階申請床.Location = New System.Drawing.Point(552, 37)
         Me.Numeric２階申請床.Name = "Numeric２階申請床"
         Me.Numeric２階申請床.Size = New System.Drawing.Size(60, 19)
+        Me.Numeric２階申請床.DecimalPlaces = 2
+        Me.Numeric２階申請床.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
+        Me.Numeric２階申請床.Maximum = New Decimal(New Integer() {100000, 0, 0, 0})
         Me.Numeric２階申請床.Tag = "6"
         '
         'Label２階床面積
@@ -30606,6 +30696,9 @@ Partial Public Class maincad
         Me.Numeric１階申請床.Location = New System.Drawing.Point(6, 66)
         Me.Numeric１階申請床.Name = "Numeric１階申請床"
         Me.Numeric１階申請床.Size = New System.Drawing.Size(60, 19)
+        Me.Numeric１階申請床.DecimalPlaces = 2
+        Me.Numeric１階申請床.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
+        Me.Numeric１階申請床.Maximum = New Decimal(New Integer() {100000, 0, 0, 0})
         Me.Numeric１階申請床.Tag = "0"
         '
         'Label２階ＢＡＬ
@@ -30719,7 +30812,7 @@ Partial Public Class maincad
         Me.GroupBox112.Controls.Add(Me.Label748)
         Me.GroupBox112.Controls.Add(Me.Text詳細柱負担２階柱小径)
         Me.GroupBox112.Controls.Add(Me.Text詳細柱負担１階柱小径)
-        Me.GroupBox112.Location = New System.Drawing.Point(219, 3723)
+        Me.GroupBox112.Location = New System.Drawing.Point(3, 3997)
         Me.GroupBox112.Name = "GroupBox112"
         Me.GroupBox112.Size = New System.Drawing.Size(340, 93)
         Me.GroupBox112.Text = "GroupBox112"
@@ -30821,7 +30914,7 @@ Partial Public Class maincad
         Me.GroupBox113.Controls.Add(Me.Label768)
         Me.GroupBox113.Controls.Add(Me.Button簡易初期化)
         Me.GroupBox113.Controls.Add(Me.Button柱小径負担初期化)
-        Me.GroupBox113.Location = New System.Drawing.Point(3, 3822)
+        Me.GroupBox113.Location = New System.Drawing.Point(349, 3997)
         Me.GroupBox113.Name = "GroupBox113"
         Me.GroupBox113.Size = New System.Drawing.Size(384, 176)
         Me.GroupBox113.Text = "GroupBox113"
@@ -30983,7 +31076,7 @@ Partial Public Class maincad
         '
         Me.GroupBox114.Controls.Add(Me.Radio建物用途2)
         Me.GroupBox114.Controls.Add(Me.Radio建物用途1)
-        Me.GroupBox114.Location = New System.Drawing.Point(3, 4612)
+        Me.GroupBox114.Location = New System.Drawing.Point(285, 4204)
         Me.GroupBox114.Name = "GroupBox114"
         Me.GroupBox114.Size = New System.Drawing.Size(174, 43)
         Me.GroupBox114.Text = "GroupBox114"
@@ -31014,7 +31107,7 @@ Partial Public Class maincad
         Me.Group建物軒勾配.Controls.Add(Me.Text建物軒出)
         Me.Group建物軒勾配.Controls.Add(Me.Check建物軒勾配)
         Me.Group建物軒勾配.Controls.Add(Me.Label建物用途)
-        Me.Group建物軒勾配.Location = New System.Drawing.Point(393, 3822)
+        Me.Group建物軒勾配.Location = New System.Drawing.Point(3, 4179)
         Me.Group建物軒勾配.Name = "Group建物軒勾配"
         Me.Group建物軒勾配.Size = New System.Drawing.Size(382, 71)
         Me.Group建物軒勾配.Text = "建物軒勾配"
@@ -31089,7 +31182,7 @@ Partial Public Class maincad
         Me.Group簡易建物軒勾配.Controls.Add(Me.Text簡易建物軒出)
         Me.Group簡易建物軒勾配.Controls.Add(Me.Check簡易建物軒勾配)
         Me.Group簡易建物軒勾配.Controls.Add(Me.Label簡易建物用途)
-        Me.Group簡易建物軒勾配.Location = New System.Drawing.Point(183, 4612)
+        Me.Group簡易建物軒勾配.Location = New System.Drawing.Point(3, 4256)
         Me.Group簡易建物軒勾配.Name = "Group簡易建物軒勾配"
         Me.Group簡易建物軒勾配.Size = New System.Drawing.Size(340, 64)
         Me.Group簡易建物軒勾配.Text = "簡易建物軒勾配"
@@ -31160,7 +31253,7 @@ Partial Public Class maincad
         Me.Group詳細建物辺長2.Controls.Add(Me.Label788)
         Me.Group詳細建物辺長2.Controls.Add(Me.Text詳細建物長辺長2)
         Me.Group詳細建物辺長2.Controls.Add(Me.Text詳細建物短辺長2)
-        Me.Group詳細建物辺長2.Location = New System.Drawing.Point(3, 4004)
+        Me.Group詳細建物辺長2.Location = New System.Drawing.Point(391, 4179)
         Me.Group詳細建物辺長2.Name = "Group詳細建物辺長2"
         Me.Group詳細建物辺長2.Size = New System.Drawing.Size(276, 46)
         Me.Group詳細建物辺長2.Text = "詳細建物辺長2"
@@ -31301,7 +31394,7 @@ Partial Public Class maincad
         Me.Group詳細建物辺長1.Controls.Add(Me.Label845)
         Me.Group詳細建物辺長1.Controls.Add(Me.Label早見１階柱小径比率)
         Me.Group詳細建物辺長1.Controls.Add(Me.Label早見２階柱小径比率)
-        Me.Group詳細建物辺長1.Location = New System.Drawing.Point(3, 4056)
+        Me.Group詳細建物辺長1.Location = New System.Drawing.Point(3, 4256)
         Me.Group詳細建物辺長1.Name = "Group詳細建物辺長1"
         Me.Group詳細建物辺長1.Size = New System.Drawing.Size(788, 339)
         Me.Group詳細建物辺長1.Text = "詳細建物辺長1"
@@ -32155,7 +32248,7 @@ Partial Public Class maincad
         '
         'GroupBox92
         '
-        Me.GroupBox92.Location = New System.Drawing.Point(529, 4612)
+        Me.GroupBox92.Location = New System.Drawing.Point(349, 4256)
         Me.GroupBox92.Name = "GroupBox92"
         Me.GroupBox92.Size = New System.Drawing.Size(60, 40)
         Me.GroupBox92.Text = "GroupBox92"
@@ -32164,7 +32257,7 @@ Partial Public Class maincad
         '
         Me.GroupBox116.Controls.Add(Me.Label857)
         Me.GroupBox116.Controls.Add(Me.Text詳細柱負担補足事項)
-        Me.GroupBox116.Location = New System.Drawing.Point(3, 4401)
+        Me.GroupBox116.Location = New System.Drawing.Point(3, 4601)
         Me.GroupBox116.Name = "GroupBox116"
         Me.GroupBox116.Size = New System.Drawing.Size(144, 46)
         Me.GroupBox116.Text = "GroupBox116"
@@ -32198,7 +32291,7 @@ Partial Public Class maincad
         Me.GroupBox117.Controls.Add(Me.Combo詳細柱負担２階JAS)
         Me.GroupBox117.Controls.Add(Me.Label858)
         Me.GroupBox117.Controls.Add(Me.Text柱負担補足事項)
-        Me.GroupBox117.Location = New System.Drawing.Point(153, 4401)
+        Me.GroupBox117.Location = New System.Drawing.Point(153, 4601)
         Me.GroupBox117.Name = "GroupBox117"
         Me.GroupBox117.Size = New System.Drawing.Size(332, 117)
         Me.GroupBox117.Text = "GroupBox117"
@@ -32323,7 +32416,7 @@ Partial Public Class maincad
         Me.GroupBox118.Controls.Add(Me.Label柱負担２階建物高)
         Me.GroupBox118.Controls.Add(Me.Label建物計算高)
         Me.GroupBox118.Controls.Add(Me.Checkベタ基礎頁印刷)
-        Me.GroupBox118.Location = New System.Drawing.Point(3, 4524)
+        Me.GroupBox118.Location = New System.Drawing.Point(3, 4724)
         Me.GroupBox118.Name = "GroupBox118"
         Me.GroupBox118.Size = New System.Drawing.Size(780, 120)
         Me.GroupBox118.Text = "GroupBox118"
@@ -32555,7 +32648,7 @@ Partial Public Class maincad
         Me.GroupBox119.Controls.Add(Me.Label早見表要素11)
         Me.GroupBox119.Controls.Add(Me.Label早見表要素10)
         Me.GroupBox119.Controls.Add(Me.Text準２材質)
-        Me.GroupBox119.Location = New System.Drawing.Point(3, 4682)
+        Me.GroupBox119.Location = New System.Drawing.Point(415, 4256)
         Me.GroupBox119.Name = "GroupBox119"
         Me.GroupBox119.Size = New System.Drawing.Size(362, 179)
         Me.GroupBox119.Text = "GroupBox119"
@@ -32745,13 +32838,13 @@ Partial Public Class maincad
         Me.RadioButton準壁7.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.RadioButton準壁7.Size = New System.Drawing.Size(23, 23)
         Me.RadioButton準壁7.Text = "準壁7"
-        Me.RadioButton準壁7.Tag = "300"
+        Me.RadioButton準壁7.Tag = "78"
         '
         'GroupBox121
         '
         Me.GroupBox121.Controls.Add(Me.Label874)
         Me.GroupBox121.Controls.Add(Me.Label875)
-        Me.GroupBox121.Location = New System.Drawing.Point(371, 4682)
+        Me.GroupBox121.Location = New System.Drawing.Point(3, 4441)
         Me.GroupBox121.Name = "GroupBox121"
         Me.GroupBox121.Size = New System.Drawing.Size(144, 39)
         Me.GroupBox121.Text = "GroupBox121"
@@ -33064,7 +33157,7 @@ Partial Public Class maincad
         Me.Group屋根重量2.Controls.Add(Me.Text屋根地震時重量2)
         Me.Group屋根重量2.Controls.Add(Me.Text屋根積載2)
         Me.Group屋根重量2.Controls.Add(Me.Text屋根面積02)
-        Me.Group屋根重量2.Location = New System.Drawing.Point(3, 4650)
+        Me.Group屋根重量2.Location = New System.Drawing.Point(3, 4850)
         Me.Group屋根重量2.Name = "Group屋根重量2"
         Me.Group屋根重量2.Size = New System.Drawing.Size(376, 100)
         Me.Group屋根重量2.Text = "屋根重量2"
