@@ -5095,26 +5095,31 @@ Partial Public Class maincad
         '
         Me.上削除ToolStripMenuItem.Name = "上削除ToolStripMenuItem"
         Me.上削除ToolStripMenuItem.Text = "上削除"
+        Me.上削除ToolStripMenuItem.Tag = "1"
         '
         '下削除ToolStripMenuItem
         '
         Me.下削除ToolStripMenuItem.Name = "下削除ToolStripMenuItem"
         Me.下削除ToolStripMenuItem.Text = "下削除"
+        Me.下削除ToolStripMenuItem.Tag = "2"
         '
         '左削除ToolStripMenuItem
         '
         Me.左削除ToolStripMenuItem.Name = "左削除ToolStripMenuItem"
         Me.左削除ToolStripMenuItem.Text = "左削除"
+        Me.左削除ToolStripMenuItem.Tag = "3"
         '
         '右削除ToolStripMenuItem
         '
         Me.右削除ToolStripMenuItem.Name = "右削除ToolStripMenuItem"
         Me.右削除ToolStripMenuItem.Text = "右削除"
+        Me.右削除ToolStripMenuItem.Tag = "4"
         '
         '全削除ToolStripMenuItem
         '
         Me.全削除ToolStripMenuItem.Name = "全削除ToolStripMenuItem"
         Me.全削除ToolStripMenuItem.Text = "全削除"
+        Me.全削除ToolStripMenuItem.Tag = "5"
         '
         'ToolStripSeparator25
         '
@@ -5124,11 +5129,13 @@ Partial Public Class maincad
         '
         Me.各階全削除ToolStripMenuItem.Name = "各階全削除ToolStripMenuItem"
         Me.各階全削除ToolStripMenuItem.Text = "各階全削除"
+        Me.各階全削除ToolStripMenuItem.Tag = "6"
         '
         '全階全削除ToolStripMenuItem
         '
         Me.全階全削除ToolStripMenuItem.Name = "全階全削除ToolStripMenuItem"
         Me.全階全削除ToolStripMenuItem.Text = "全階全削除"
+        Me.全階全削除ToolStripMenuItem.Tag = "7"
         '
         '部屋線消去全削除ToolStripMenuItem
         '
@@ -5150,11 +5157,13 @@ Partial Public Class maincad
         '
         Me.誤差50mm未満ToolStripMenuItem.Name = "誤差50mm未満ToolStripMenuItem"
         Me.誤差50mm未満ToolStripMenuItem.Text = "誤差50mm未満"
+        Me.誤差50mm未満ToolStripMenuItem.Tag = "1"
         '
         '誤差100mm未満ToolStripMenuItem
         '
         Me.誤差100mm未満ToolStripMenuItem.Name = "誤差100mm未満ToolStripMenuItem"
         Me.誤差100mm未満ToolStripMenuItem.Text = "誤差100mm未満"
+        Me.誤差100mm未満ToolStripMenuItem.Tag = "2"
         '
         '単柱全削除ToolStripMenuItem
         '
@@ -5701,6 +5710,7 @@ Partial Public Class maincad
         Me.ShigutiMainBord.Location = New System.Drawing.Point(75, 350)
         Me.ShigutiMainBord.Name = "ShigutiMainBord"
         Me.ShigutiMainBord.Size = New System.Drawing.Size(805, 285)
+        Me.ShigutiMainBord.Visible = False
         '
         'Panelグリッド分割
         '
@@ -5801,6 +5811,7 @@ Partial Public Class maincad
         Me.GroupBox3.Name = "GroupBox3"
         Me.GroupBox3.Size = New System.Drawing.Size(174, 50)
         Me.GroupBox3.Text = "GroupBox3"
+        Me.GroupBox3.Visible = False
         '
         'Button軸組次
         '
@@ -11599,6 +11610,7 @@ Partial Public Class maincad
         Me.sub_bord.Name = "sub_bord"
         Me.sub_bord.Size = New System.Drawing.Size(805, 285)
         Me.sub_bord.BackColor = System.Drawing.Color.White
+        Me.sub_bord.Visible = False
         '
         'OpenFileDialog1
         '
@@ -11674,6 +11686,7 @@ Partial Public Class maincad
         Me.ritumen_bord.Name = "ritumen_bord"
         Me.ritumen_bord.Size = New System.Drawing.Size(805, 575)
         Me.ritumen_bord.BackColor = System.Drawing.Color.White
+        Me.ritumen_bord.Visible = False
         '
         'ToolStripSeparator39
         '
