@@ -12827,6 +12827,7 @@ Partial Public Class maincad
         Me.Panel詳細建物重量.Controls.Add(Me.GroupBox57)
         Me.Panel詳細建物重量.Controls.Add(Me.GroupBox58)
         Me.Panel詳細建物重量.Controls.Add(Me.Group屋根重量1)
+        Me.Panel詳細建物重量.Controls.Add(Me.Group屋根重量2)
         Me.Panel詳細建物重量.Controls.Add(Me.GroupBox70)
         Me.Panel詳細建物重量.Controls.Add(Me.GroupBox62)
         Me.Panel詳細建物重量.Controls.Add(Me.GroupBox63)
@@ -12842,7 +12843,6 @@ Partial Public Class maincad
         Me.Panel詳細建物重量.Controls.Add(Me.GroupBox116)
         Me.Panel詳細建物重量.Controls.Add(Me.GroupBox117)
         Me.Panel詳細建物重量.Controls.Add(Me.GroupBox118)
-        Me.Panel詳細建物重量.Controls.Add(Me.Group屋根重量2)
         Me.Panel詳細建物重量.Location = New System.Drawing.Point(3, 3)
         Me.Panel詳細建物重量.Name = "Panel詳細建物重量"
         Me.Panel詳細建物重量.Size = New System.Drawing.Size(804, 4958)
@@ -29304,7 +29304,7 @@ Partial Public Class maincad
         Me.GroupBox70.Controls.Add(Me.Label208)
         Me.GroupBox70.Controls.Add(Me.Text屋根積載1)
         Me.GroupBox70.Controls.Add(Me.Label267)
-        Me.GroupBox70.Location = New System.Drawing.Point(386, 3368)
+        Me.GroupBox70.Location = New System.Drawing.Point(3, 3478)
         Me.GroupBox70.Name = "GroupBox70"
         Me.GroupBox70.Size = New System.Drawing.Size(342, 100)
         Me.GroupBox70.Text = "GroupBox70"
@@ -29438,7 +29438,7 @@ Partial Public Class maincad
         Me.GroupBox62.Controls.Add(Me.Button屋根面積計算1)
         Me.GroupBox62.Controls.Add(Me.Text屋根重量1)
         Me.GroupBox62.Controls.Add(Me.Text屋根面積1)
-        Me.GroupBox62.Location = New System.Drawing.Point(3, 3478)
+        Me.GroupBox62.Location = New System.Drawing.Point(3, 3584)
         Me.GroupBox62.Name = "GroupBox62"
         Me.GroupBox62.Size = New System.Drawing.Size(789, 133)
         Me.GroupBox62.Text = "GroupBox62"
@@ -29683,7 +29683,7 @@ Partial Public Class maincad
         '
         Me.GroupBox63.Controls.Add(Me.Radio屋根勾配10)
         Me.GroupBox63.Controls.Add(Me.Radio屋根勾配11)
-        Me.GroupBox63.Location = New System.Drawing.Point(3, 3617)
+        Me.GroupBox63.Location = New System.Drawing.Point(3, 3723)
         Me.GroupBox63.Name = "GroupBox63"
         Me.GroupBox63.Size = New System.Drawing.Size(188, 43)
         Me.GroupBox63.Text = "GroupBox63"
@@ -29708,7 +29708,7 @@ Partial Public Class maincad
         '
         Me.GroupBox64.Controls.Add(Me.Radio軒の出10)
         Me.GroupBox64.Controls.Add(Me.Radio軒の出11)
-        Me.GroupBox64.Location = New System.Drawing.Point(197, 3617)
+        Me.GroupBox64.Location = New System.Drawing.Point(197, 3723)
         Me.GroupBox64.Name = "GroupBox64"
         Me.GroupBox64.Size = New System.Drawing.Size(164, 43)
         Me.GroupBox64.Text = "GroupBox64"
@@ -29744,7 +29744,7 @@ Partial Public Class maincad
         Me.GroupBox65.Controls.Add(Me.Text小屋裏荷重11)
         Me.GroupBox65.Controls.Add(Me.Label709)
         Me.GroupBox65.Controls.Add(Me.ShapeContainer4)
-        Me.GroupBox65.Location = New System.Drawing.Point(367, 3617)
+        Me.GroupBox65.Location = New System.Drawing.Point(367, 3723)
         Me.GroupBox65.Name = "GroupBox65"
         Me.GroupBox65.Size = New System.Drawing.Size(386, 100)
         Me.GroupBox65.Text = "GroupBox65"
@@ -30008,7 +30008,7 @@ Partial Public Class maincad
         Me.GroupBox126.Controls.Add(Me.Label757)
         Me.GroupBox126.Controls.Add(Me.Text詳細柱負担２階床面積)
         Me.GroupBox126.Controls.Add(Me.Text詳細柱負担２階階高)
-        Me.GroupBox126.Location = New System.Drawing.Point(3, 3723)
+        Me.GroupBox126.Location = New System.Drawing.Point(3, 3829)
         Me.GroupBox126.Name = "GroupBox126"
         Me.GroupBox126.Size = New System.Drawing.Size(210, 46)
         Me.GroupBox126.Text = "GroupBox126"
@@ -30091,7 +30091,7 @@ Partial Public Class maincad
         Me.GroupBox125.Controls.Add(Me.Check柱負担5印刷)
         Me.GroupBox125.Controls.Add(Me.Check柱負担4印刷)
         Me.GroupBox125.Controls.Add(Me.Check柱負担3印刷)
-        Me.GroupBox125.Location = New System.Drawing.Point(3, 3775)
+        Me.GroupBox125.Location = New System.Drawing.Point(3, 3881)
         Me.GroupBox125.Name = "GroupBox125"
         Me.GroupBox125.Size = New System.Drawing.Size(778, 216)
         Me.GroupBox125.Text = "GroupBox125"
@@ -30825,7 +30825,7 @@ Partial Public Class maincad
         Me.GroupBox112.Controls.Add(Me.Label748)
         Me.GroupBox112.Controls.Add(Me.Text詳細柱負担２階柱小径)
         Me.GroupBox112.Controls.Add(Me.Text詳細柱負担１階柱小径)
-        Me.GroupBox112.Location = New System.Drawing.Point(3, 3997)
+        Me.GroupBox112.Location = New System.Drawing.Point(3, 4103)
         Me.GroupBox112.Name = "GroupBox112"
         Me.GroupBox112.Size = New System.Drawing.Size(340, 93)
         Me.GroupBox112.Text = "GroupBox112"
@@ -30927,7 +30927,7 @@ Partial Public Class maincad
         Me.GroupBox113.Controls.Add(Me.Label768)
         Me.GroupBox113.Controls.Add(Me.Button簡易初期化)
         Me.GroupBox113.Controls.Add(Me.Button柱小径負担初期化)
-        Me.GroupBox113.Location = New System.Drawing.Point(349, 3997)
+        Me.GroupBox113.Location = New System.Drawing.Point(349, 4103)
         Me.GroupBox113.Name = "GroupBox113"
         Me.GroupBox113.Size = New System.Drawing.Size(384, 176)
         Me.GroupBox113.Text = "GroupBox113"
@@ -31120,7 +31120,7 @@ Partial Public Class maincad
         Me.Group建物軒勾配.Controls.Add(Me.Text建物軒出)
         Me.Group建物軒勾配.Controls.Add(Me.Check建物軒勾配)
         Me.Group建物軒勾配.Controls.Add(Me.Label建物用途)
-        Me.Group建物軒勾配.Location = New System.Drawing.Point(3, 4179)
+        Me.Group建物軒勾配.Location = New System.Drawing.Point(3, 4285)
         Me.Group建物軒勾配.Name = "Group建物軒勾配"
         Me.Group建物軒勾配.Size = New System.Drawing.Size(382, 71)
         Me.Group建物軒勾配.Text = "建物軒勾配"
@@ -31266,7 +31266,7 @@ Partial Public Class maincad
         Me.Group詳細建物辺長2.Controls.Add(Me.Label788)
         Me.Group詳細建物辺長2.Controls.Add(Me.Text詳細建物長辺長2)
         Me.Group詳細建物辺長2.Controls.Add(Me.Text詳細建物短辺長2)
-        Me.Group詳細建物辺長2.Location = New System.Drawing.Point(391, 4179)
+        Me.Group詳細建物辺長2.Location = New System.Drawing.Point(391, 4285)
         Me.Group詳細建物辺長2.Name = "Group詳細建物辺長2"
         Me.Group詳細建物辺長2.Size = New System.Drawing.Size(276, 46)
         Me.Group詳細建物辺長2.Text = "詳細建物辺長2"
@@ -31407,7 +31407,7 @@ Partial Public Class maincad
         Me.Group詳細建物辺長1.Controls.Add(Me.Label845)
         Me.Group詳細建物辺長1.Controls.Add(Me.Label早見１階柱小径比率)
         Me.Group詳細建物辺長1.Controls.Add(Me.Label早見２階柱小径比率)
-        Me.Group詳細建物辺長1.Location = New System.Drawing.Point(3, 4256)
+        Me.Group詳細建物辺長1.Location = New System.Drawing.Point(3, 4362)
         Me.Group詳細建物辺長1.Name = "Group詳細建物辺長1"
         Me.Group詳細建物辺長1.Size = New System.Drawing.Size(788, 339)
         Me.Group詳細建物辺長1.Text = "詳細建物辺長1"
@@ -32270,7 +32270,7 @@ Partial Public Class maincad
         '
         Me.GroupBox116.Controls.Add(Me.Label857)
         Me.GroupBox116.Controls.Add(Me.Text詳細柱負担補足事項)
-        Me.GroupBox116.Location = New System.Drawing.Point(3, 4601)
+        Me.GroupBox116.Location = New System.Drawing.Point(3, 4707)
         Me.GroupBox116.Name = "GroupBox116"
         Me.GroupBox116.Size = New System.Drawing.Size(144, 46)
         Me.GroupBox116.Text = "GroupBox116"
@@ -32304,7 +32304,7 @@ Partial Public Class maincad
         Me.GroupBox117.Controls.Add(Me.Combo詳細柱負担２階JAS)
         Me.GroupBox117.Controls.Add(Me.Label858)
         Me.GroupBox117.Controls.Add(Me.Text柱負担補足事項)
-        Me.GroupBox117.Location = New System.Drawing.Point(153, 4601)
+        Me.GroupBox117.Location = New System.Drawing.Point(153, 4707)
         Me.GroupBox117.Name = "GroupBox117"
         Me.GroupBox117.Size = New System.Drawing.Size(332, 117)
         Me.GroupBox117.Text = "GroupBox117"
@@ -32429,7 +32429,7 @@ Partial Public Class maincad
         Me.GroupBox118.Controls.Add(Me.Label柱負担２階建物高)
         Me.GroupBox118.Controls.Add(Me.Label建物計算高)
         Me.GroupBox118.Controls.Add(Me.Checkベタ基礎頁印刷)
-        Me.GroupBox118.Location = New System.Drawing.Point(3, 4724)
+        Me.GroupBox118.Location = New System.Drawing.Point(3, 4830)
         Me.GroupBox118.Name = "GroupBox118"
         Me.GroupBox118.Size = New System.Drawing.Size(780, 120)
         Me.GroupBox118.Text = "GroupBox118"
@@ -33170,7 +33170,7 @@ Partial Public Class maincad
         Me.Group屋根重量2.Controls.Add(Me.Text屋根地震時重量2)
         Me.Group屋根重量2.Controls.Add(Me.Text屋根積載2)
         Me.Group屋根重量2.Controls.Add(Me.Text屋根面積02)
-        Me.Group屋根重量2.Location = New System.Drawing.Point(3, 4850)
+        Me.Group屋根重量2.Location = New System.Drawing.Point(386, 3368)
         Me.Group屋根重量2.Name = "Group屋根重量2"
         Me.Group屋根重量2.Size = New System.Drawing.Size(376, 100)
         Me.Group屋根重量2.Text = "屋根重量2"
