@@ -1,0 +1,71 @@
+Imports System.Reflection
+Imports System.Threading
+
+' Runs every test's window work on one thread with a message loop, as the program runs it
+' (My.Forms keeps one default instance per thread). Message boxes that the program shows are
+' answered with Answer (No, where the box has none of that kind: it is closed).
+Public Module Harness
+    Public Answer As DialogResult = DialogResult.OK
+    Private uiThread As Thread
+    Private host As Form
+
+    Public Sub Ui(action As Action)
+        If uiThread Is Nothing Then StartThread()
+        Dim failure As Exception = Nothing
+        host.Invoke(New Action(Sub()
+                                   Try
+                                       action()
+                                   Catch ex As Exception
+                                       failure = ex
+                                   End Try
+                               End Sub))
+        If failure IsNot Nothing Then Throw New TargetInvocationException(failure)
+    End Sub
+
+    Private Sub StartThread()
+        Dim ready As New ManualResetEvent(False)
+        uiThread = New Thread(Sub()
+                                  host = New Form()
+                                  Dim handle = host.Handle
+                                  Dim closer As New System.Windows.Forms.Timer() With {.Interval = 100}
+                                  AddHandler closer.Tick, AddressOf AnswerDialogs
+                                  closer.Start()
+                                  ready.Set()
+                                  Application.Run()
+                              End Sub)
+        uiThread.SetApartmentState(ApartmentState.STA)
+        uiThread.IsBackground = True
+        uiThread.Start()
+        ready.WaitOne()
+    End Sub
+
+    Private Sub AnswerDialogs(sender As Object, e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If f.GetType().Name <> "MessageBoxForm" Then Continue For
+            Dim pick = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.DialogResult = Answer)
+            If pick IsNot Nothing Then pick.PerformClick() Else f.Close()
+        Next
+    End Sub
+
+    ' The main window as the program starts it, behind the one-hour connection check: the test
+    ' sets the connection's start time itself, as a licensed connection would.
+    Public Function MainWindow() As KabeChk6.maincad
+        Dim f = KabeChk6.My.MyProject.Forms.maincad
+        SetField(f, "irw", Date.Now)
+        SetField(f, "chkdt1", Date.Now)
+        If Not f.Visible Then f.Show()
+        Return f
+    End Function
+
+    Public Sub SetField(target As Object, name As String, value As Object)
+        target.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).SetValue(target, value)
+    End Sub
+
+    Public Function GetField(target As Object, name As String) As Object
+        Return target.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(target)
+    End Function
+
+    Public Function Invoke(target As Object, name As String, ParamArray args() As Object) As Object
+        Return target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(target, args)
+    End Function
+End Module
