@@ -26,7 +26,10 @@ Partial Public Class maincad
             Case 2
                 Call tid()
             Case 3
+                ' tfu snaps Now_X/Now_Y, so the click goes in and comes back through them.
+                Now_X = imq : Now_Y = imr
                 Call tfu()
+                imq = Now_X : imr = Now_Y
             Case 4
                 Call tip()
             Case 5

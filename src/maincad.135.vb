@@ -91,16 +91,121 @@ Partial Public Class maincad
 
     End Sub
     ''' <summary>
-    ''' Finishes the band that main_bord_MouseDown started (bDown): the press corner StartUserX/Y
-    ''' goes to imi/imm and the release point to imq/imr, converted as MouseDown converts the press
-    ''' (viewWidth and viewHeight still hold its plan-unit sizes), then tda applies the band.
+    ''' Hands a left click on the board to the routine of the current tool (WorkStyle within the
+    ''' mode WorkSentakuSyile). The release point is turned into plan units in imq/imr as
+    ''' MouseDown turns the press (viewWidth and viewHeight still hold its plan-unit sizes); the
+    ''' routines snap it themselves through tli. A band that MouseDown started (bDown) gets its
+    ''' press corner StartUserX/Y in imi/imm and is applied by tda, or by tjl for the wall-length
+    ''' lines of mode 13; a press and release without a band in WorkStyle 110 is a pick (tja).
+    ''' Walls, quasi-walls and rectangles take two clicks: the first keeps the snapped point in
+    ''' imi/imm and starts the rubber band that MouseMove follows, the second hands the figure to
+    ''' tdw as offsets WWxx1..WWyy2 from that point, the form in which tdw stores a numeric entry.
     ''' </summary>
     Private Sub main_bord_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles main_bord.MouseUp
-        If ma.mh.bDown = False Or e.Button <> Windows.Forms.MouseButtons.Left Then Exit Sub
-        imi = StartUserX : imm = StartUserY
-        imq = e.X / ma.mh.scaleFactor + Int((-viewWidth) / 2 - viewWidth * ma.mh.GentenX)
-        imr = Int(viewHeight / 2 + viewHeight * ma.mh.GentenY) - e.Y / ma.mh.scaleFactor
-        tda()
+        Dim leftX, topY, mae As Integer
+        If e.Button <> Windows.Forms.MouseButtons.Left Then Exit Sub
+        If ma.mh.DXF_IdoChk = True Or KaritenCount > 0 Or ijb > 0 Then Exit Sub
+        leftX = Int((-viewWidth) / 2 - viewWidth * ma.mh.GentenX)
+        topY = Int(viewHeight / 2 + viewHeight * ma.mh.GentenY)
+        imq = e.X / ma.mh.scaleFactor + leftX
+        imr = topY - e.Y / ma.mh.scaleFactor
+
+        If ma.mh.bDown = True Then
+            imi = StartUserX : imm = StartUserY
+            If ma.mh.WorkStyle = 110 And ma.mh.ptEnd.X = -500000 Then
+                ma.mh.bDown = False
+                ma.mh.drawFlag = False
+                tja()
+            ElseIf ma.mh.WorkSentakuSyile = 13 Then
+                ma.mh.bDown = False
+                imk = imq : imo = imr
+                tjl()
+            Else
+                tda()
+            End If
+            ' The next press starts a new band.
+            ma.mh.drawFlag = False
+            Exit Sub
+        End If
+
+        Select Case ma.mh.WorkStyle
+            Case 1
+                '単線削除
+                If ma.mh.WorkSentakuSyile = 20 Then
+                    tlr()
+                Else
+                    tis()
+                    ' tis leaves TansenSakujoChk False only when it hit nothing; modes 12 and 13
+                    ' then try their area and wall-length lines.
+                    If (ma.mh.WorkSentakuSyile = 12 Or ma.mh.WorkSentakuSyile = 13) And ma.mh.TansenSakujoChk = False Then tle()
+                End If
+                GamenSaihyoji()
+            Case 6
+                '選択
+                If ma.mh.WorkSentakuSyile = 13 Then
+                    tlb()
+                ElseIf ma.mh.WorkSentakuSyile = 20 Then
+                    tlf()
+                ElseIf ma.mh.WorkSentakuSyile = 0 Or ma.mh.WorkSentakuSyile = 6 Then
+                    ' A line is picked first; a click on no line picks the floor under it.
+                    ma.mh.SentakuZumiChk = False
+                    tja()
+                    If ma.mh.SentakuZumiChk = False Then tjg()
+                ElseIf ma.mh.WorkSentakuSyile <> 2 Then
+                    tja()
+                End If
+            Case 21, 22
+                '通り芯入力: a click on a label or beside an axis toggles that label, elsewhere adds an axis
+                If ma.mh.WorkSentakuSyile = 2 Then
+                    teg()
+                    If iqo = True Then
+                        tef()
+                        GamenSaihyoji()
+                    Else
+                        thr()
+                    End If
+                End If
+            Case 35
+                '数値入力
+                tdw()
+            Case 3, 8 To 17, 25 To 30, 40 To 59, 78
+                '四角床・耐力壁・準耐力壁
+                If ma.mh.WorkStyle = 3 And ma.mh.WorkSentakuSyile <> 0 And ma.mh.WorkSentakuSyile <> 6 Then Exit Sub
+                If ma.mh.drawFlag = False Then
+                    tli()
+                    imi = imq : imm = imr
+                    ma.mh.ptStart.X = (imq - leftX) * ma.mh.scaleFactor
+                    ma.mh.ptStart.Y = (topY - imr) * ma.mh.scaleFactor
+                    ma.mh.drawFlag = True
+                    ma.mh.ptEnd.X = -500000
+                    ma.mh.ptEnd.Y = -500000
+                Else
+                    If ma.mh.ptEnd.X <> -500000 Then irx(ma.mh.ptStart, ma.mh.ptEnd)
+                    tli()
+                    imk = imq : imo = imr
+                    ' Shift locks the line as MouseMove locks the band.
+                    If ma.mh.ShiftDownChk = True And ma.mh.WorkStyle <> 3 Then
+                        If Math.Abs(imi - imk) <= Math.Abs(imm - imo) Then
+                            imk = imi
+                        Else
+                            imo = imm
+                        End If
+                    End If
+                    ma.mh.WWxx1 = 0 : ma.mh.WWyy1 = 0
+                    ma.mh.WWxx2 = imk - imi : ma.mh.WWyy2 = imo - imm
+                    imq = imi : imr = imm
+                    mae = ma.mh.LineCount
+                    tdw()
+                    ma.mh.drawFlag = False
+                    If ma.mh.LineCount > mae Then
+                        ' A quasi-wall just added is checked against the earlier ones.
+                        If ma.mh.WorkSentakuSyile = 9 Then tdy()
+                        ' Undo is enabled because a line has just been added.
+                        ToolStrip戻る.Enabled = True
+                        戻るToolStripMenuItem.Enabled = True
+                    End If
+                End If
+        End Select
     End Sub
     Private Sub tda()
         ma.mh.bDown = False
