@@ -97,9 +97,10 @@ Partial Public Class maincad
     ''' routines snap it themselves through tli. A band that MouseDown started (bDown) gets its
     ''' press corner StartUserX/Y in imi/imm and is applied by tda, or by tjl for the wall-length
     ''' lines of mode 13; a press and release without a band in WorkStyle 110 is a pick (tja).
-    ''' Walls, quasi-walls and rectangles take two clicks: the first keeps the snapped point in
+    ''' Walls, quasi-walls, rectangles and 計測 take two clicks: the first keeps the snapped point in
     ''' imi/imm and starts the rubber band that MouseMove follows, the second hands the figure to
-    ''' tdw as offsets WWxx1..WWyy2 from that point, the form in which tdw stores a numeric entry.
+    ''' tdw as offsets WWxx1..WWyy2 from that point, the form in which tdw stores a numeric entry
+    ''' (計測 shows the length in Label計測表示 instead).
     ''' </summary>
     Private Sub main_bord_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles main_bord.MouseUp
         Dim leftX, topY, mae As Integer
@@ -168,8 +169,8 @@ Partial Public Class maincad
             Case 35
                 '数値入力
                 tdw()
-            Case 3, 8 To 17, 25 To 30, 40 To 59, 78
-                '四角床・耐力壁・準耐力壁
+            Case 3, 8 To 17, 25 To 30, 40 To 59, 78, 111
+                '四角床・耐力壁・準耐力壁・計測
                 If ma.mh.WorkStyle = 3 And ma.mh.WorkSentakuSyile <> 0 And ma.mh.WorkSentakuSyile <> 6 Then Exit Sub
                 If ma.mh.drawFlag = False Then
                     tli()
@@ -183,6 +184,12 @@ Partial Public Class maincad
                     If ma.mh.ptEnd.X <> -500000 Then irx(ma.mh.ptStart, ma.mh.ptEnd)
                     tli()
                     imk = imq : imo = imr
+                    If ma.mh.WorkStyle = 111 Then
+                        ' The measured length, cut to 0.1 as the delta labels are.
+                        Label計測表示.Text = CStr(Fix(Math.Sqrt((imk - imi) ^ 2 + (imo - imm) ^ 2) * 10) / 10)
+                        ma.mh.drawFlag = False
+                        Exit Sub
+                    End If
                     ' Shift locks the line as MouseMove locks the band.
                     If ma.mh.ShiftDownChk = True And ma.mh.WorkStyle <> 3 Then
                         If Math.Abs(imi - imk) <= Math.Abs(imm - imo) Then
