@@ -105,6 +105,8 @@ Partial Public Class maincad
     Private Sub main_bord_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles main_bord.MouseUp
         Dim leftX, topY, mae As Integer
         If e.Button <> Windows.Forms.MouseButtons.Left Then Exit Sub
+        ' A DXF move, temporary points (KaritenCount) and the extend/connect modes (ijb) have no
+        ' click routine in the files.
         If ma.mh.DXF_IdoChk = True Or KaritenCount > 0 Or ijb > 0 Then Exit Sub
         leftX = Int((-viewWidth) / 2 - viewWidth * ma.mh.GentenX)
         topY = Int(viewHeight / 2 + viewHeight * ma.mh.GentenY)
