@@ -136,6 +136,9 @@ Partial Public Class maincad
                 '単線削除
                 If ma.mh.WorkSentakuSyile = 20 Then
                     tlr()
+                ElseIf ma.mh.WorkSentakuSyile = 4 Then
+                    ' 梁 (type 7)
+                    tiz()
                 Else
                     tis()
                     ' tis leaves TansenSakujoChk False only when it hit nothing; modes 12 and 13
@@ -149,6 +152,12 @@ Partial Public Class maincad
                     tlb()
                 ElseIf ma.mh.WorkSentakuSyile = 20 Then
                     tlf()
+                ElseIf ma.mh.WorkSentakuSyile = 3 Then
+                    ' 柱 and 金物 points
+                    tjd()
+                ElseIf ma.mh.WorkSentakuSyile = 4 Then
+                    ' 梁 (type 7)
+                    tjh()
                 ElseIf ma.mh.WorkSentakuSyile = 0 Or ma.mh.WorkSentakuSyile = 6 Then
                     ' A line is picked first; a click on no line picks the floor under it.
                     ma.mh.SentakuZumiChk = False
