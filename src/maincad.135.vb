@@ -215,9 +215,9 @@ Partial Public Class maincad
                     mae = ma.mh.LineCount
                     tdw()
                     ma.mh.drawFlag = False
+                    ' A quasi-wall just added is checked against the earlier ones, and may be taken back.
+                    If ma.mh.WorkSentakuSyile = 9 And ma.mh.LineCount > mae Then tdy()
                     If ma.mh.LineCount > mae Then
-                        ' A quasi-wall just added is checked against the earlier ones.
-                        If ma.mh.WorkSentakuSyile = 9 Then tdy()
                         ' Undo is enabled because a line has just been added.
                         ToolStrip戻る.Enabled = True
                         戻るToolStripMenuItem.Enabled = True
