@@ -3,39 +3,23 @@ Imports KabeChk6.ma
 
 Partial Public Class insatu
     Inherits Form
-    Private 印刷順4_2 As Integer
     Private 印刷順4_1 As Integer
-    Private 印刷階順 As Integer
-    Private 縮尺 As Integer
-    Private 頁数 As Integer
-    Private KENKOKU_HAJI_FLG As Integer
     Private 目次ページカウント As Double
-    Private SS(30) As Integer
     Private 目次ページ数 As Integer
     Private 表紙印刷順 As Integer
-    Private 印刷順3 As Integer
-    Private 吹抜けChk As Boolean
-    Private 平面描画Chk As Boolean
     Private 区画描画Chk As Boolean
     Private KENKOKU_SETUGO_COUNT As Integer
-    Private KENKOKU_HAJI_SEQ As Integer
     Private KENKOKU_SETUGO_FLG As Boolean
     Private SETUGO_NASHI As Single
-    Private 改ページ_縮尺 As Single
     Private 金物描画Chk As Boolean
     Private 耐風描画Chk As Boolean
     Private KabeSyurui As String
-    Private Lrw(3) As Integer
-    Private Lrh(3) As Integer
-    Private Lrw2(3) As Integer
-    Private Lrh2(3) As Integer
     Private 平面図印刷順 As Boolean
-    Private 柱数Ｘ As Integer
 
     ''' <summary>
     ''' Called by PrintDocument1 once per page. All progress lives in form-level fields that
-    ''' survive between calls. 表紙印刷順 picks the section (Case 1 to 20), 印刷順4_1 and 印刷順4_2 pick
-    ''' the sub-page inside it, 印刷階順 picks the floor from 1 to Kaidate + 1, and 縮尺 and
+    ''' survive between calls. 表紙印刷順 picks the section (Case 1 to 20), 印刷順4_1 and bpk pick
+    ''' the sub-page inside it, bpn picks the floor from 1 to Kaidate + 1, and brj and
     ''' YukaKukakuHoko pick the layout variant. Every page label sets these for the next call,
     ''' sets e.HasMorePages and leaves with Exit Sub. Reordering those assignments changes which
     ''' page comes next.
@@ -147,14 +131,14 @@ Partial Public Class insatu
                                 ElseIf 印刷順4_1 = 3 Then
                                     GoTo 平面図B2
                                 ElseIf 印刷順4_1 = 4 Then
-                                    ' Only KeisanHoho 11 with 建物重量選択Chk keeps 印刷順4_2 as set by
+                                    ' Only KeisanHoho 11 with 建物重量選択Chk keeps bpk as set by
                                     ' the caller and so can start with the per-floor stage 1.
-                                    ' Otherwise 印刷順4_2 is forced to 2, and the page jumps
+                                    ' Otherwise bpk is forced to 2, and the page jumps
                                     ' straight to the single stage-2 page.
                                     If KeisanHoho = 11 And 建物重量選択Chk = True Then
                                         GoTo 平面図床面積
                                     Else
-                                        印刷順4_2 = 2
+                                        bpk = 2
                                         GoTo 平面図床面積
                                     End If
                                 ElseIf 印刷順4_1 = 5 Then
@@ -170,16 +154,16 @@ Partial Public Class insatu
                             ' after the plans is ticked, not even the contents page, the job
                             ' ends in this call.
                             If Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
-                                印刷順3 = 100
+                                bph = 100
                                 表紙印刷順 = 100
-                                印刷順4_2 = 100
+                                bpk = 100
                                 印刷順4_1 = 100
-                                印刷階順 = 100
-                                縮尺 = 100
+                                bpn = 100
+                                brj = 100
                                 YukaKukakuHoko = 100
-                                頁数 = 1
+                                btg = 1
                                 ' Finishing pattern used throughout. Every counter is parked
-                                ' at 100, which no Case handles, and 頁数 returns to 1. The
+                                ' at 100, which no Case handles, and btg returns to 1. The
                                 ' preview dialog is then pointed at PrintDocument4, so any
                                 ' further rendering it does uses that document and not this
                                 ' handler.
@@ -187,7 +171,7 @@ Partial Public Class insatu
                                 e.HasMorePages = False
                                 ' Cleared so that a split list left in progress does not carry
                                 ' into the next job.
-                                KENKOKU_HAJI_FLG = 0
+                                bqg = 0
                                 Exit Sub
                             End If
 
@@ -201,19 +185,19 @@ Partial Public Class insatu
                             ElseIf 印刷順4_1 = 5 Then
                                 GoTo 平面図柱負担面積
                             End If
-                            ' SS(1) is taken only on the first pass, and here it is 頁数 itself,
-                            ' whereas 平面図印刷 stores 頁数 - 1. 頁数 then skips one page per floor
+                            ' bth(1) is taken only on the first pass, and here it is btg itself,
+                            ' whereas 平面図印刷 stores btg - 1. btg then skips one page per floor
                             ' for the plans that are not drawn here; Kaidate = 1 adds 2.
-                            If 印刷順4_1 <= 2 And SS(1) = 0 Then
-                                SS(1) = 頁数
+                            If 印刷順4_1 <= 2 And bth(1) = 0 Then
+                                bth(1) = btg
                             End If
-                            頁数 = 頁数 + Kaidate + 1
+                            btg = btg + Kaidate + 1
 
-                            ' KeisanHoho 11 or 12 with 吹抜けChk reserves a second set, matching
+                            ' KeisanHoho 11 or 12 with bul reserves a second set, matching
                             ' the extra 平面図B1 pages of the drawn path. Example: Kaidate = 1
                             ' then reserves 4 pages in all.
-                            If (KeisanHoho = 11 Or KeisanHoho = 12) And 吹抜けChk = True Then
-                                頁数 = 頁数 + Kaidate + 1
+                            If (KeisanHoho = 11 Or KeisanHoho = 12) And bul = True Then
+                                btg = btg + Kaidate + 1
                             End If
 
                             ' Only the first ticked follow-on page is picked here. Each one
@@ -265,22 +249,22 @@ Partial Public Class insatu
                             ElseIf 印刷順4_1 = 3 Then
                                 GoTo 壁量計算バランス
                             ElseIf 印刷順4_1 = 4 Then
-                                ' 柱数Ｘ is the larger of Lrw and Lrh, plus the larger of Lrw2
-                                ' and Lrh2, for this floor. Above 36 the detail goes on two
-                                ' pages. Example: Lrw 20, Lrh 15, Lrw2 18 and Lrh2 10 give 20
+                                ' boz is the larger of bqr and bqs, plus the larger of bqt
+                                ' and bqu, for this floor. Above 36 the detail goes on two
+                                ' pages. Example: bqr 20, bqs 15, bqt 18 and bqu 10 give 20
                                 ' + 18 = 38, so 詳細1 and then 詳細２ are printed.
-                                If Lrw(印刷階順) > Lrh(印刷階順) Then
-                                    柱数Ｘ = Lrw(印刷階順)
+                                If bqr(bpn) > bqs(bpn) Then
+                                    boz = bqr(bpn)
                                 Else
-                                    柱数Ｘ = Lrh(印刷階順)
+                                    boz = bqs(bpn)
                                 End If
-                                If Lrw2(印刷階順) > Lrh2(印刷階順) Then
-                                    柱数Ｘ = 柱数Ｘ + Lrw2(印刷階順)
+                                If bqt(bpn) > bqu(bpn) Then
+                                    boz = boz + bqt(bpn)
                                 Else
-                                    柱数Ｘ = 柱数Ｘ + Lrh2(印刷階順)
+                                    boz = boz + bqu(bpn)
                                 End If
-                                If 柱数Ｘ > 36 Then
-                                    If 印刷順4_2 = 1 Then
+                                If boz > 36 Then
+                                    If bpk = 1 Then
                                         GoTo 壁量計算納まり詳細1
                                     Else
                                         GoTo 壁量計算納まり詳細２
@@ -410,8 +394,8 @@ Partial Public Class insatu
                                 表紙印刷順 = 表紙印刷順 + 1
                             End If
                         Else
-                            ' In A3 plan mode the hardware plan is not drawn. SS(30) takes 頁数
-                            ' - 1 and 頁数 skips Kaidate + 1 pages. SS(30) is overwritten here
+                            ' In A3 plan mode the hardware plan is not drawn. bth(30) takes btg
+                            ' - 1 and btg skips Kaidate + 1 pages. bth(30) is overwritten here
                             ' rather than set once.
                             If CheckＮ値一覧.Checked = True Then
                                 If Check金物一覧表.Checked = False And Check平面図金物.Checked = False Then
@@ -422,12 +406,12 @@ Partial Public Class insatu
                                     ElseIf Check金物一覧表.Checked = False And 印刷順4_1 = 1 Then
                                         ' No page is drawn on this branch. The section moves
                                         ' on in the same call after reserving the numbering.
-                                        SS(30) = 頁数 - 1
-                                        頁数 = 頁数 + Kaidate + 1
+                                        bth(30) = btg - 1
+                                        btg = btg + Kaidate + 1
                                         表紙印刷順 = 表紙印刷順 + 1
                                     ElseIf Check平面図金物.Checked = True And 印刷順4_1 = 2 Then
-                                        SS(30) = 頁数 - 1
-                                        頁数 = 頁数 + Kaidate + 1
+                                        bth(30) = btg - 1
+                                        btg = btg + Kaidate + 1
                                         表紙印刷順 = 表紙印刷順 + 1
                                     End If
                                 End If
@@ -559,10 +543,10 @@ Partial Public Class insatu
                         End If
 
                         If Check性能胴差通し柱.Checked = True Then
-                            ' SS(18) is stored as 頁数 here, before the label runs. The 頁数 - 1
+                            ' bth(18) is stored as btg here, before the label runs. The btg - 1
                             ' assignment at 性能胴差通し柱 is therefore skipped on this path.
-                            If SS(18) = 0 Then
-                                SS(18) = 頁数
+                            If bth(18) = 0 Then
+                                bth(18) = btg
                             End If
 
                             GoTo 性能胴差通し柱
@@ -582,24 +566,24 @@ Partial Public Class insatu
                         End If
 
                         If Check性能床倍率.Checked = True Then
-                            ' SS(17) takes 頁数 when 性能床倍率 is ticked. No page is drawn for it
+                            ' bth(17) takes btg when 性能床倍率 is ticked. No page is drawn for it
                             ' here; it only adds one to the contents count below.
-                            If SS(17) = 0 Then
-                                SS(17) = 頁数
+                            If bth(17) = 0 Then
+                                bth(17) = btg
                             End If
                         End If
 
                         ' Contents check, repeated at the end of most sections. 目次ページカウント is
-                        ' the largest positive value in SS(1) to SS(30), plus one when 性能床倍率
-                        ' is ticked. Example: SS(3) = 4 and SS(6) = 9 with the rest 0 give 9,
+                        ' the largest positive value in bth(1) to bth(30), plus one when 性能床倍率
+                        ' is ticked. Example: bth(3) = 4 and bth(6) = 9 with the rest 0 give 9,
                         ' or 10 with 床倍率. If the result differs from 目次ページ数, the run goes on
                         ' towards Case 20 and 目次最終描画. If it is equal, the job ends without
                         ' that page.
                         If Check目次印刷.Checked Then
                             目次ページカウント = 0
                             For k = 1 To 30
-                                If (Val(SS(k)) > 0) And (目次ページカウント < Val(SS(k))) Then
-                                    目次ページカウント = Val(SS(k))
+                                If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
+                                    目次ページカウント = Val(bth(k))
                                 End If
                             Next
 
@@ -610,14 +594,14 @@ Partial Public Class insatu
                             If 目次ページ数 <> 目次ページカウント Then
                                 表紙印刷順 = 表紙印刷順 + 1
                             Else
-                                印刷順3 = 100
+                                bph = 100
                                 表紙印刷順 = 100
-                                印刷順4_2 = 100
+                                bpk = 100
                                 印刷順4_1 = 100
-                                印刷階順 = 100
-                                縮尺 = 100
+                                bpn = 100
+                                brj = 100
                                 YukaKukakuHoko = 100
-                                頁数 = 1
+                                btg = 1
                                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                                 e.HasMorePages = False
                                 Exit Sub
@@ -629,11 +613,11 @@ Partial Public Class insatu
                             ツールバー.Items.Item(ml.obc()).Enabled = False
                         End If
                         ' Case 20 prints the final contents page after every section has run
-                        ' and recorded its page in SS.
+                        ' and recorded its page in bth.
                         If Check目次印刷.Checked Then
                             GoTo 目次印刷
                         End If
-                        頁数 = 1
+                        btg = 1
                         e.HasMorePages = False
                 End Select
             End While
@@ -651,14 +635,14 @@ Print_Page1:
             ' list at every earlier page, or the job can end before reaching it.
             If Check設計概要.Checked = False And Check平面図.Checked = False And Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
                 Call 書式設定8()
-                印刷順3 = 100
+                bph = 100
                 表紙印刷順 = 100
-                印刷順4_2 = 100
+                bpk = 100
                 印刷順4_1 = 100
-                印刷階順 = 100
-                縮尺 = 100
+                bpn = 100
+                brj = 100
                 YukaKukakuHoko = 100
-                頁数 = 1
+                btg = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
                 Exit Sub
@@ -682,14 +666,14 @@ Print_Page2:
 
             目次描画(e.Graphics)
             If Check設計概要.Checked = False And Check平面図.Checked = False And Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
-                印刷順3 = 100
+                bph = 100
                 表紙印刷順 = 100
-                印刷順4_2 = 100
+                bpk = 100
                 印刷順4_1 = 100
-                印刷階順 = 100
-                縮尺 = 100
+                bpn = 100
+                brj = 100
                 YukaKukakuHoko = 100
-                頁数 = 1
+                btg = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
                 Exit Sub
@@ -707,9 +691,9 @@ Print_Page1_1:
 
             設計概要描画(e.Graphics)
             書式設定2()
-            ' SS(0) keeps the summary's page number (頁数 - 1) once. SS(0) lies outside the
+            ' bth(0) keeps the summary's page number (btg - 1) once. bth(0) lies outside the
             ' range 1 to 30 scanned for the contents count.
-            If SS(0) = 0 Then SS(0) = 頁数 - 1
+            If bth(0) = 0 Then bth(0) = btg - 1
             設計概要本文描画(e.Graphics)
             Call 書式設定7()
             ' Sub-pages follow in a fixed order: 2 耐力壁仕様, 3 特殊壁仕様, 4 準耐力壁等, 5 地震時壁量係数. Each
@@ -743,22 +727,22 @@ Print_Page1_1:
                     表紙印刷順 = 表紙印刷順 + 1
                     e.HasMorePages = True  'ページあまりあり
                 ElseIf Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
-                    印刷順3 = 100
+                    bph = 100
                     表紙印刷順 = 100
-                    印刷順4_2 = 100
+                    bpk = 100
                     印刷順4_1 = 100
-                    印刷階順 = 100
-                    縮尺 = 100
+                    bpn = 100
+                    brj = 100
                     YukaKukakuHoko = 100
-                    頁数 = 1
+                    btg = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
-                    KENKOKU_HAJI_FLG = 0
+                    bqg = 0
                 ElseIf Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                     目次ページカウント = 0
                     For k = 1 To 30
-                        If (Val(SS(k)) > 0) And (目次ページカウント < Val(SS(k))) Then
-                            目次ページカウント = Val(SS(k))
+                        If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
+                            目次ページカウント = Val(bth(k))
                         End If
                     Next
                     If Check性能床倍率.Checked = True Then
@@ -769,17 +753,17 @@ Print_Page1_1:
                         表紙印刷順 = 表紙印刷順 + 1
                         e.HasMorePages = True  'ページあまりあり
                     Else
-                        印刷順3 = 100
+                        bph = 100
                         表紙印刷順 = 100
-                        印刷順4_2 = 100
+                        bpk = 100
                         印刷順4_1 = 100
-                        印刷階順 = 100
-                        縮尺 = 100
+                        bpn = 100
+                        brj = 100
                         YukaKukakuHoko = 100
-                        頁数 = 1
+                        btg = 1
                         PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                         e.HasMorePages = False
-                        KENKOKU_HAJI_FLG = 0
+                        bqg = 0
                     End If
                 Else
                     印刷順4_1 = 1
@@ -788,22 +772,22 @@ Print_Page1_1:
                 End If
             ElseIf Check平面図.Checked = False And Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
                 Call 書式設定8()
-                印刷順3 = 100
+                bph = 100
                 表紙印刷順 = 100
-                印刷順4_2 = 100
+                bpk = 100
                 印刷順4_1 = 100
-                印刷階順 = 100
-                縮尺 = 100
+                bpn = 100
+                brj = 100
                 YukaKukakuHoko = 100
-                頁数 = 1
+                btg = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
-                KENKOKU_HAJI_FLG = 0
+                bqg = 0
             ElseIf Check平面図.Checked = False And Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                 目次ページカウント = 0
                 For k = 1 To 30
-                    If (Val(SS(k)) > 0) And (目次ページカウント < Val(SS(k))) Then
-                        目次ページカウント = Val(SS(k))
+                    If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
+                        目次ページカウント = Val(bth(k))
                     End If
                 Next
                 If Check性能床倍率.Checked = True Then
@@ -814,17 +798,17 @@ Print_Page1_1:
                     表紙印刷順 = 表紙印刷順 + 1
                     e.HasMorePages = True  'ページあまりあり
                 Else
-                    印刷順3 = 100
+                    bph = 100
                     表紙印刷順 = 100
-                    印刷順4_2 = 100
+                    bpk = 100
                     印刷順4_1 = 100
-                    印刷階順 = 100
-                    縮尺 = 100
+                    bpn = 100
+                    brj = 100
                     YukaKukakuHoko = 100
-                    頁数 = 1
+                    btg = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
-                    KENKOKU_HAJI_FLG = 0
+                    bqg = 0
                 End If
             Else
                 表紙印刷順 = 表紙印刷順 + 1
@@ -912,22 +896,22 @@ Print_Page2_1:
                         表紙印刷順 = 表紙印刷順 + 1
                         e.HasMorePages = True  'ページあまりあり
                     ElseIf Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
-                        印刷順3 = 100
+                        bph = 100
                         表紙印刷順 = 100
-                        印刷順4_2 = 100
+                        bpk = 100
                         印刷順4_1 = 100
-                        印刷階順 = 100
-                        縮尺 = 100
+                        bpn = 100
+                        brj = 100
                         YukaKukakuHoko = 100
-                        頁数 = 1
+                        btg = 1
                         PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                         e.HasMorePages = False
-                        KENKOKU_HAJI_FLG = 0
+                        bqg = 0
                     ElseIf Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                         目次ページカウント = 0
                         For k = 1 To 30
-                            If (Val(SS(k)) > 0) And (目次ページカウント < Val(SS(k))) Then
-                                目次ページカウント = Val(SS(k))
+                            If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
+                                目次ページカウント = Val(bth(k))
                             End If
                         Next
                         If Check性能床倍率.Checked = True Then
@@ -938,17 +922,17 @@ Print_Page2_1:
                             表紙印刷順 = 表紙印刷順 + 1
                             e.HasMorePages = True  'ページあまりあり
                         Else
-                            印刷順3 = 100
+                            bph = 100
                             表紙印刷順 = 100
-                            印刷順4_2 = 100
+                            bpk = 100
                             印刷順4_1 = 100
-                            印刷階順 = 100
-                            縮尺 = 100
+                            bpn = 100
+                            brj = 100
                             YukaKukakuHoko = 100
-                            頁数 = 1
+                            btg = 1
                             PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                             e.HasMorePages = False
-                            KENKOKU_HAJI_FLG = 0
+                            bqg = 0
                         End If
                     Else
                         印刷順4_1 = 1
@@ -956,22 +940,22 @@ Print_Page2_1:
                         e.HasMorePages = True  'ページあまりあり
                     End If
                 ElseIf Check平面図.Checked = False And Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
-                    印刷順3 = 100
+                    bph = 100
                     表紙印刷順 = 100
-                    印刷順4_2 = 100
+                    bpk = 100
                     印刷順4_1 = 100
-                    印刷階順 = 100
-                    縮尺 = 100
+                    bpn = 100
+                    brj = 100
                     YukaKukakuHoko = 100
-                    頁数 = 1
+                    btg = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
-                    KENKOKU_HAJI_FLG = 0
+                    bqg = 0
                 ElseIf Check平面図.Checked = False And Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                     目次ページカウント = 0
                     For k = 1 To 30
-                        If (Val(SS(k)) > 0) And (目次ページカウント < Val(SS(k))) Then
-                            目次ページカウント = Val(SS(k))
+                        If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
+                            目次ページカウント = Val(bth(k))
                         End If
                     Next
                     If Check性能床倍率.Checked = True Then
@@ -982,17 +966,17 @@ Print_Page2_1:
                         表紙印刷順 = 表紙印刷順 + 1
                         e.HasMorePages = True  'ページあまりあり
                     Else
-                        印刷順3 = 100
+                        bph = 100
                         表紙印刷順 = 100
-                        印刷順4_2 = 100
+                        bpk = 100
                         印刷順4_1 = 100
-                        印刷階順 = 100
-                        縮尺 = 100
+                        bpn = 100
+                        brj = 100
                         YukaKukakuHoko = 100
-                        頁数 = 1
+                        btg = 1
                         PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                         e.HasMorePages = False
-                        KENKOKU_HAJI_FLG = 0
+                        bqg = 0
                     End If
                 Else
                     表紙印刷順 = 表紙印刷順 + 1
@@ -1023,22 +1007,22 @@ Print_Page2_1:
                     表紙印刷順 = 表紙印刷順 + 1
                     e.HasMorePages = True  'ページあまりあり
                 ElseIf Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
-                    印刷順3 = 100
+                    bph = 100
                     表紙印刷順 = 100
-                    印刷順4_2 = 100
+                    bpk = 100
                     印刷順4_1 = 100
-                    印刷階順 = 100
-                    縮尺 = 100
+                    bpn = 100
+                    brj = 100
                     YukaKukakuHoko = 100
-                    頁数 = 1
+                    btg = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
-                    KENKOKU_HAJI_FLG = 0
+                    bqg = 0
                 ElseIf Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                     目次ページカウント = 0
                     For k = 1 To 30
-                        If (Val(SS(k)) > 0) And (目次ページカウント < Val(SS(k))) Then
-                            目次ページカウント = Val(SS(k))
+                        If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
+                            目次ページカウント = Val(bth(k))
                         End If
                     Next
                     If Check性能床倍率.Checked = True Then
@@ -1049,17 +1033,17 @@ Print_Page2_1:
                         表紙印刷順 = 表紙印刷順 + 1
                         e.HasMorePages = True  'ページあまりあり
                     Else
-                        印刷順3 = 100
+                        bph = 100
                         表紙印刷順 = 100
-                        印刷順4_2 = 100
+                        bpk = 100
                         印刷順4_1 = 100
-                        印刷階順 = 100
-                        縮尺 = 100
+                        bpn = 100
+                        brj = 100
                         YukaKukakuHoko = 100
-                        頁数 = 1
+                        btg = 1
                         PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                         e.HasMorePages = False
-                        KENKOKU_HAJI_FLG = 0
+                        bqg = 0
                     End If
                 Else
                     印刷順4_1 = 1
@@ -1067,22 +1051,22 @@ Print_Page2_1:
                     e.HasMorePages = True  'ページあまりあり
                 End If
             ElseIf Check平面図.Checked = False And Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
-                印刷順3 = 100
+                bph = 100
                 表紙印刷順 = 100
-                印刷順4_2 = 100
+                bpk = 100
                 印刷順4_1 = 100
-                印刷階順 = 100
-                縮尺 = 100
+                bpn = 100
+                brj = 100
                 YukaKukakuHoko = 100
-                頁数 = 1
+                btg = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
-                KENKOKU_HAJI_FLG = 0
+                bqg = 0
             ElseIf Check平面図.Checked = False And Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                 目次ページカウント = 0
                 For k = 1 To 30
-                    If (Val(SS(k)) > 0) And (目次ページカウント < Val(SS(k))) Then
-                        目次ページカウント = Val(SS(k))
+                    If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
+                        目次ページカウント = Val(bth(k))
                     End If
                 Next
                 If Check性能床倍率.Checked = True Then '性能表示-床倍率　チェックボックス
@@ -1093,17 +1077,17 @@ Print_Page2_1:
                     表紙印刷順 = 表紙印刷順 + 1
                     e.HasMorePages = True  'ページあまりあり
                 Else
-                    印刷順3 = 100
+                    bph = 100
                     表紙印刷順 = 100
-                    印刷順4_2 = 100
+                    bpk = 100
                     印刷順4_1 = 100
-                    印刷階順 = 100
-                    縮尺 = 100
+                    bpn = 100
+                    brj = 100
                     YukaKukakuHoko = 100
-                    頁数 = 1
+                    btg = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
-                    KENKOKU_HAJI_FLG = 0
+                    bqg = 0
                 End If
             Else
                 表紙印刷順 = 表紙印刷順 + 1
@@ -1138,22 +1122,22 @@ Print_Page3_1:
                     表紙印刷順 = 表紙印刷順 + 1
                     e.HasMorePages = True  'ページあまりあり
                 ElseIf Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
-                    印刷順3 = 100
+                    bph = 100
                     表紙印刷順 = 100
-                    印刷順4_2 = 100
+                    bpk = 100
                     印刷順4_1 = 100
-                    印刷階順 = 100
-                    縮尺 = 100
+                    bpn = 100
+                    brj = 100
                     YukaKukakuHoko = 100
-                    頁数 = 1
+                    btg = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
-                    KENKOKU_HAJI_FLG = 0
+                    bqg = 0
                 ElseIf Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                     目次ページカウント = 0
                     For k = 1 To 30
-                        If (Val(SS(k)) > 0) And (目次ページカウント < Val(SS(k))) Then
-                            目次ページカウント = Val(SS(k))
+                        If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
+                            目次ページカウント = Val(bth(k))
                         End If
                     Next
                     If Check性能床倍率.Checked = True Then
@@ -1164,17 +1148,17 @@ Print_Page3_1:
                         表紙印刷順 = 表紙印刷順 + 1
                         e.HasMorePages = True  'ページあまりあり
                     Else
-                        印刷順3 = 100
+                        bph = 100
                         表紙印刷順 = 100
-                        印刷順4_2 = 100
+                        bpk = 100
                         印刷順4_1 = 100
-                        印刷階順 = 100
-                        縮尺 = 100
+                        bpn = 100
+                        brj = 100
                         YukaKukakuHoko = 100
-                        頁数 = 1
+                        btg = 1
                         PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                         e.HasMorePages = False
-                        KENKOKU_HAJI_FLG = 0
+                        bqg = 0
                     End If
                 Else
                     印刷順4_1 = 1
@@ -1182,22 +1166,22 @@ Print_Page3_1:
                     e.HasMorePages = True  'ページあまりあり
                 End If
             ElseIf Check平面図.Checked = False And Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
-                印刷順3 = 100
+                bph = 100
                 表紙印刷順 = 100
-                印刷順4_2 = 100
+                bpk = 100
                 印刷順4_1 = 100
-                印刷階順 = 100
-                縮尺 = 100
+                bpn = 100
+                brj = 100
                 YukaKukakuHoko = 100
-                頁数 = 1
+                btg = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
-                KENKOKU_HAJI_FLG = 0
+                bqg = 0
             ElseIf Check平面図.Checked = False And Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                 目次ページカウント = 0
                 For k = 1 To 30
-                    If (Val(SS(k)) > 0) And (目次ページカウント < Val(SS(k))) Then
-                        目次ページカウント = Val(SS(k))
+                    If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
+                        目次ページカウント = Val(bth(k))
                     End If
                 Next
                 If Check性能床倍率.Checked = True Then
@@ -1208,17 +1192,17 @@ Print_Page3_1:
                     表紙印刷順 = 表紙印刷順 + 1
                     e.HasMorePages = True  'ページあまりあり
                 Else
-                    印刷順3 = 100
+                    bph = 100
                     表紙印刷順 = 100
-                    印刷順4_2 = 100
+                    bpk = 100
                     印刷順4_1 = 100
-                    印刷階順 = 100
-                    縮尺 = 100
+                    bpn = 100
+                    brj = 100
                     YukaKukakuHoko = 100
-                    頁数 = 1
+                    btg = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
-                    KENKOKU_HAJI_FLG = 0
+                    bqg = 0
                 End If
             Else
                 表紙印刷順 = 表紙印刷順 + 1
@@ -1248,22 +1232,22 @@ Print_Page4_1:
                     表紙印刷順 = 表紙印刷順 + 1
                     e.HasMorePages = True  'ページあまりあり
                 ElseIf Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
-                    印刷順3 = 100
+                    bph = 100
                     表紙印刷順 = 100
-                    印刷順4_2 = 100
+                    bpk = 100
                     印刷順4_1 = 100
-                    印刷階順 = 100
-                    縮尺 = 100
+                    bpn = 100
+                    brj = 100
                     YukaKukakuHoko = 100
-                    頁数 = 1
+                    btg = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
-                    KENKOKU_HAJI_FLG = 0
+                    bqg = 0
                 ElseIf Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                     目次ページカウント = 0
                     For k = 1 To 30
-                        If (Val(SS(k)) > 0) And (目次ページカウント < Val(SS(k))) Then
-                            目次ページカウント = Val(SS(k))
+                        If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
+                            目次ページカウント = Val(bth(k))
                         End If
                     Next
                     If Check性能床倍率.Checked = True Then
@@ -1274,17 +1258,17 @@ Print_Page4_1:
                         表紙印刷順 = 表紙印刷順 + 1
                         e.HasMorePages = True  'ページあまりあり
                     Else
-                        印刷順3 = 100
+                        bph = 100
                         表紙印刷順 = 100
-                        印刷順4_2 = 100
+                        bpk = 100
                         印刷順4_1 = 100
-                        印刷階順 = 100
-                        縮尺 = 100
+                        bpn = 100
+                        brj = 100
                         YukaKukakuHoko = 100
-                        頁数 = 1
+                        btg = 1
                         PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                         e.HasMorePages = False
-                        KENKOKU_HAJI_FLG = 0
+                        bqg = 0
                     End If
                 Else
                     印刷順4_1 = 1
@@ -1292,22 +1276,22 @@ Print_Page4_1:
                     e.HasMorePages = True  'ページあまりあり
                 End If
             ElseIf Check平面図.Checked = False And Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
-                印刷順3 = 100
+                bph = 100
                 表紙印刷順 = 100
-                印刷順4_2 = 100
+                bpk = 100
                 印刷順4_1 = 100
-                印刷階順 = 100
-                縮尺 = 100
+                bpn = 100
+                brj = 100
                 YukaKukakuHoko = 100
-                頁数 = 1
+                btg = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
-                KENKOKU_HAJI_FLG = 0
+                bqg = 0
             ElseIf Check平面図.Checked = False And Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                 目次ページカウント = 0
                 For k = 1 To 30
-                    If (Val(SS(k)) > 0) And (目次ページカウント < Val(SS(k))) Then
-                        目次ページカウント = Val(SS(k))
+                    If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
+                        目次ページカウント = Val(bth(k))
                     End If
                 Next
                 If Check性能床倍率.Checked = True Then '性能表示-床倍率　チェックボックス
@@ -1318,17 +1302,17 @@ Print_Page4_1:
                     表紙印刷順 = 表紙印刷順 + 1
                     e.HasMorePages = True  'ページあまりあり
                 Else
-                    印刷順3 = 100
+                    bph = 100
                     表紙印刷順 = 100
-                    印刷順4_2 = 100
+                    bpk = 100
                     印刷順4_1 = 100
-                    印刷階順 = 100
-                    縮尺 = 100
+                    bpn = 100
+                    brj = 100
                     YukaKukakuHoko = 100
-                    頁数 = 1
+                    btg = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
-                    KENKOKU_HAJI_FLG = 0
+                    bqg = 0
                 End If
             Else
                 表紙印刷順 = 表紙印刷順 + 1
@@ -1346,15 +1330,15 @@ Print_Page5_1:
             書式設定6()
             If KeisanHoho = 11 And 建物重量選択Chk = True Then
                 地震時壁量係数描画1(e.Graphics)
-                ' When 印刷階順 equals 5 after the draw call, 印刷順4_1 stays at 5. The next call
+                ' When bpn equals 5 after the draw call, 印刷順4_1 stays at 5. The next call
                 ' prints another page of this table before moving on.
-                If 印刷階順 = 5 Then
+                If bpn = 5 Then
                     e.HasMorePages = True  'ページあまりあり
                     Exit Sub
                 End If
             Else
                 地震時壁量係数描画2(e.Graphics)
-                If 印刷階順 = 5 Then
+                If bpn = 5 Then
                     e.HasMorePages = True  'ページあまりあり
                     Exit Sub
                 End If
@@ -1370,22 +1354,22 @@ Print_Page5_1:
                     Exit Sub
                 End If
                 If Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
-                    印刷順3 = 100
+                    bph = 100
                     表紙印刷順 = 100
-                    印刷順4_2 = 100
+                    bpk = 100
                     印刷順4_1 = 100
-                    印刷階順 = 100
-                    縮尺 = 100
+                    bpn = 100
+                    brj = 100
                     YukaKukakuHoko = 100
-                    頁数 = 1
+                    btg = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
-                    KENKOKU_HAJI_FLG = 0
+                    bqg = 0
                 ElseIf Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                     目次ページカウント = 0
                     For k = 1 To 30
-                        If (Val(SS(k)) > 0) And (目次ページカウント < Val(SS(k))) Then
-                            目次ページカウント = Val(SS(k))
+                        If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
+                            目次ページカウント = Val(bth(k))
                         End If
                     Next
                     If Check性能床倍率.Checked = True Then
@@ -1396,17 +1380,17 @@ Print_Page5_1:
                         表紙印刷順 = 表紙印刷順 + 1
                         e.HasMorePages = True  'ページあまりあり
                     Else
-                        印刷順3 = 100
+                        bph = 100
                         表紙印刷順 = 100
-                        印刷順4_2 = 100
+                        bpk = 100
                         印刷順4_1 = 100
-                        印刷階順 = 100
-                        縮尺 = 100
+                        bpn = 100
+                        brj = 100
                         YukaKukakuHoko = 100
-                        頁数 = 1
+                        btg = 1
                         PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                         e.HasMorePages = False
-                        KENKOKU_HAJI_FLG = 0
+                        bqg = 0
                     End If
                 Else
                     印刷順4_1 = 1
@@ -1416,22 +1400,22 @@ Print_Page5_1:
                 Exit Sub
             End If
             If Check平面図.Checked = False And Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
-                印刷順3 = 100
+                bph = 100
                 表紙印刷順 = 100
-                印刷順4_2 = 100
+                bpk = 100
                 印刷順4_1 = 100
-                印刷階順 = 100
-                縮尺 = 100
+                bpn = 100
+                brj = 100
                 YukaKukakuHoko = 100
-                頁数 = 1
+                btg = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
-                KENKOKU_HAJI_FLG = 0
+                bqg = 0
             ElseIf Check平面図.Checked = False And Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                 目次ページカウント = 0
                 For k = 1 To 30
-                    If (Val(SS(k)) > 0) And (目次ページカウント < Val(SS(k))) Then
-                        目次ページカウント = Val(SS(k))
+                    If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
+                        目次ページカウント = Val(bth(k))
                     End If
                 Next
                 If Check性能床倍率.Checked = True Then
@@ -1442,17 +1426,17 @@ Print_Page5_1:
                     表紙印刷順 = 表紙印刷順 + 1
                     e.HasMorePages = True  'ページあまりあり
                 Else
-                    印刷順3 = 100
+                    bph = 100
                     表紙印刷順 = 100
-                    印刷順4_2 = 100
+                    bpk = 100
                     印刷順4_1 = 100
-                    印刷階順 = 100
-                    縮尺 = 100
+                    bpn = 100
+                    brj = 100
                     YukaKukakuHoko = 100
-                    頁数 = 1
+                    btg = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
-                    KENKOKU_HAJI_FLG = 0
+                    bqg = 0
                 End If
             Else
                 表紙印刷順 = 表紙印刷順 + 1
@@ -1468,8 +1452,8 @@ Print_Page5_1:
             End If
 
             平面図見出し描画(e.Graphics)
-            If SS(1) = 0 Then
-                SS(1) = 頁数 - 1
+            If bth(1) = 0 Then
+                bth(1) = btg - 1
             End If
             図要素描画13(e.Graphics)
             図要素描画03(e.Graphics)
@@ -1486,52 +1470,52 @@ Print_Page5_1:
             図要素描画12(e.Graphics)
             書式設定1()
             ' After the last floor, the follow-on plan pages are tried in order: B1
-            ' (KeisanHoho 11 or 12 with 吹抜けChk), then 3 壁率比, 4 床面積 and 5 柱負担面積. Each later
+            ' (KeisanHoho 11 or 12 with bul), then 3 壁率比, 4 床面積 and 5 柱負担面積. Each later
             ' label checks only the ones after it, so a new page type must be added to every
             ' earlier chain.
-            If 印刷階順 = Kaidate + 1 Then
-                印刷階順 = 1
-                If (KeisanHoho = 11 Or KeisanHoho = 12) And 吹抜けChk = True Then
-                    印刷順4_2 = 1
+            If bpn = Kaidate + 1 Then
+                bpn = 1
+                If (KeisanHoho = 11 Or KeisanHoho = 12) And bul = True Then
+                    bpk = 1
                     印刷順4_1 = 2
                     e.HasMorePages = True  'ページあまりあり
                     Exit Sub
                 End If
                 If Check壁率比.Checked = True And Check14床面積.Checked = True Then
-                    印刷順4_2 = 1
+                    bpk = 1
                     印刷順4_1 = 3
                     e.HasMorePages = True  'ページあまりあり
                     Exit Sub
                 End If
                 If Check面積壁長ライン図.Checked = True Then
-                    印刷順4_2 = 1
+                    bpk = 1
                     印刷順4_1 = 4
                     e.HasMorePages = True  'ページあまりあり
                     Exit Sub
                 End If
                 If Check柱負担面積図.Checked = True Then
-                    印刷順4_2 = 1
+                    bpk = 1
                     印刷順4_1 = 5
                     e.HasMorePages = True  'ページあまりあり
                     Exit Sub
                 End If
                 If Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
-                    印刷順3 = 100
+                    bph = 100
                     表紙印刷順 = 100
-                    印刷順4_2 = 100
+                    bpk = 100
                     印刷順4_1 = 100
-                    印刷階順 = 100
-                    縮尺 = 100
+                    bpn = 100
+                    brj = 100
                     YukaKukakuHoko = 100
-                    頁数 = 1
+                    btg = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
-                    KENKOKU_HAJI_FLG = 0
+                    bqg = 0
                 ElseIf Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                     目次ページカウント = 0
                     For k = 1 To 30
-                        If (Val(SS(k)) > 0) And (目次ページカウント < Val(SS(k))) Then
-                            目次ページカウント = Val(SS(k))
+                        If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
+                            目次ページカウント = Val(bth(k))
                         End If
                     Next
                     If Check性能床倍率.Checked = True Then
@@ -1542,17 +1526,17 @@ Print_Page5_1:
                         表紙印刷順 = 表紙印刷順 + 1
                         e.HasMorePages = True  'ページあまりあり
                     Else
-                        印刷順3 = 100
+                        bph = 100
                         表紙印刷順 = 100
-                        印刷順4_2 = 100
+                        bpk = 100
                         印刷順4_1 = 100
-                        印刷階順 = 100
-                        縮尺 = 100
+                        bpn = 100
+                        brj = 100
                         YukaKukakuHoko = 100
-                        頁数 = 1
+                        btg = 1
                         PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                         e.HasMorePages = False
-                        KENKOKU_HAJI_FLG = 0
+                        bqg = 0
                     End If
                 Else
                     印刷順4_1 = 1
@@ -1561,7 +1545,7 @@ Print_Page5_1:
                 End If
                 Exit Sub
             End If
-            印刷階順 = 印刷階順 + 1
+            bpn = bpn + 1
             e.HasMorePages = True  'ページあまりあり
             Exit Sub
 
@@ -1571,10 +1555,10 @@ Print_Page5_1:
                 ツールバー.Items.Item(ml.obc()).Enabled = False
             End If
 
-            印刷順3 = 2
+            bph = 2
             平面図2見出し描画(e.Graphics)
             書式設定1()
-            平面描画Chk = True
+            bta = True
             書式設定13()
             平面図2枠描画(e.Graphics)
             図要素描画03(e.Graphics)
@@ -1585,46 +1569,46 @@ Print_Page5_1:
             図要素描画09(e.Graphics)
             図要素描画10(e.Graphics)
             図要素描画12(e.Graphics)
-            平面描画Chk = False
+            bta = False
             ' The same floor loop as the main plan. B1 does not offer itself again and goes on
             ' to 3, 4 or 5.
-            If 印刷階順 = Kaidate + 1 Then
-                印刷階順 = 1
+            If bpn = Kaidate + 1 Then
+                bpn = 1
                 If Check壁率比.Checked = True And Check14床面積.Checked = True Then
-                    印刷順4_2 = 1
+                    bpk = 1
                     印刷順4_1 = 3
                     e.HasMorePages = True  'ページあまりあり
                     Exit Sub
                 End If
                 If Check面積壁長ライン図.Checked = True Then
-                    印刷順4_2 = 1
+                    bpk = 1
                     印刷順4_1 = 4
                     e.HasMorePages = True  'ページあまりあり
                     Exit Sub
                 End If
                 If Check柱負担面積図.Checked = True Then
-                    印刷順4_2 = 1
+                    bpk = 1
                     印刷順4_1 = 5
                     e.HasMorePages = True  'ページあまりあり
                     Exit Sub
                 End If
                 If Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
-                    印刷順3 = 100
+                    bph = 100
                     表紙印刷順 = 100
-                    印刷順4_2 = 100
+                    bpk = 100
                     印刷順4_1 = 100
-                    印刷階順 = 100
-                    縮尺 = 100
+                    bpn = 100
+                    brj = 100
                     YukaKukakuHoko = 100
-                    頁数 = 1
+                    btg = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
-                    KENKOKU_HAJI_FLG = 0
+                    bqg = 0
                 ElseIf Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                     目次ページカウント = 0
                     For k = 1 To 30
-                        If (Val(SS(k)) > 0) And (目次ページカウント < Val(SS(k))) Then
-                            目次ページカウント = Val(SS(k))
+                        If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
+                            目次ページカウント = Val(bth(k))
                         End If
                     Next
                     If Check性能床倍率.Checked = True Then
@@ -1635,17 +1619,17 @@ Print_Page5_1:
                         表紙印刷順 = 表紙印刷順 + 1
                         e.HasMorePages = True  'ページあまりあり
                     Else
-                        印刷順3 = 100
+                        bph = 100
                         表紙印刷順 = 100
-                        印刷順4_2 = 100
+                        bpk = 100
                         印刷順4_1 = 100
-                        印刷階順 = 100
-                        縮尺 = 100
+                        bpn = 100
+                        brj = 100
                         YukaKukakuHoko = 100
-                        頁数 = 1
+                        btg = 1
                         PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                         e.HasMorePages = False
-                        KENKOKU_HAJI_FLG = 0
+                        bqg = 0
                     End If
                 Else
                     印刷順4_1 = 1
@@ -1654,7 +1638,7 @@ Print_Page5_1:
                 End If
                 Exit Sub
             End If
-            印刷階順 = 印刷階順 + 1
+            bpn = bpn + 1
             e.HasMorePages = True  'ページあまりあり
             Exit Sub
 
@@ -1667,7 +1651,7 @@ Print_Page5_1:
             ' This page draws only when both 壁率比 and 14床面積 are ticked; every route into it
             ' checks both first.
             If Check壁率比.Checked = True And Check14床面積.Checked = True Then
-                縮尺 = 1
+                brj = 1
                 平面図A3見出し描画(e.Graphics)
                 壁率比平面描画(e.Graphics)
                 区画描画Chk = True
@@ -1677,40 +1661,40 @@ Print_Page5_1:
                 図要素描画05(e.Graphics)
                 図要素描画16(e.Graphics)
                 図要素描画10(e.Graphics)
-                If 印刷順4_2 = 1 Then
+                If bpk = 1 Then
                     図要素描画15(e.Graphics)
                 End If
                 図要素描画12(e.Graphics)
                 区画描画Chk = False
-                If 印刷階順 = Kaidate + 1 Then
-                    印刷階順 = 1
+                If bpn = Kaidate + 1 Then
+                    bpn = 1
                     印刷順4_1 = 1
-                    印刷順4_2 = 1
+                    bpk = 1
                     If Check面積壁長ライン図.Checked = True Then
-                        印刷順4_2 = 1
+                        bpk = 1
                         印刷順4_1 = 4
                         e.HasMorePages = True  'ページあまりあり
                     ElseIf Check柱負担面積図.Checked = True Then
-                        印刷順4_2 = 1
+                        bpk = 1
                         印刷順4_1 = 5
                         e.HasMorePages = True  'ページあまりあり
                     ElseIf Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
-                        印刷順3 = 100
+                        bph = 100
                         表紙印刷順 = 100
-                        印刷順4_2 = 100
+                        bpk = 100
                         印刷順4_1 = 100
-                        印刷階順 = 100
-                        縮尺 = 100
+                        bpn = 100
+                        brj = 100
                         YukaKukakuHoko = 100
-                        頁数 = 1
+                        btg = 1
                         PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                         e.HasMorePages = False
-                        KENKOKU_HAJI_FLG = 0
+                        bqg = 0
                     ElseIf Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                         目次ページカウント = 0
                         For k = 1 To 30
-                            If (Val(SS(k)) > 0) And (目次ページカウント < Val(SS(k))) Then
-                                目次ページカウント = Val(SS(k))
+                            If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
+                                目次ページカウント = Val(bth(k))
                             End If
                         Next
                         If Check性能床倍率.Checked = True Then
@@ -1721,27 +1705,27 @@ Print_Page5_1:
                             表紙印刷順 = 表紙印刷順 + 1
                             e.HasMorePages = True  'ページあまりあり
                         Else
-                            印刷順3 = 100
+                            bph = 100
                             表紙印刷順 = 100
-                            印刷順4_2 = 100
+                            bpk = 100
                             印刷順4_1 = 100
-                            印刷階順 = 100
-                            縮尺 = 100
+                            bpn = 100
+                            brj = 100
                             YukaKukakuHoko = 100
-                            頁数 = 1
+                            btg = 1
                             PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                             e.HasMorePages = False
-                            KENKOKU_HAJI_FLG = 0
+                            bqg = 0
                         End If
                     Else
                         表紙印刷順 = 表紙印刷順 + 1
-                        縮尺 = 1
+                        brj = 1
                         印刷順4_1 = 1
                         e.HasMorePages = True  'ページあまりあり
                     End If
                 Else
-                    印刷順4_2 = 1
-                    印刷階順 = 印刷階順 + 1
+                    bpk = 1
+                    bpn = bpn + 1
                     e.HasMorePages = True  'ページあまりあり
                 End If
             End If
@@ -1753,11 +1737,11 @@ Print_Page5_1:
                 ツールバー.Items.Item(ml.obc()).Enabled = False
             End If
 
-            ' Stage 1 draws one page per floor, then one more page with 印刷階順 = 4, then
-            ' restarts at floor 1 for stage 2 (印刷順4_2 = 2). Example: Kaidate = 1 gives floor
-            ' 1, floor 2, the 印刷階順 = 4 page, then stage 2. The value 4 stays distinct from
+            ' Stage 1 draws one page per floor, then one more page with bpn = 4, then
+            ' restarts at floor 1 for stage 2 (bpk = 2). Example: Kaidate = 1 gives floor
+            ' 1, floor 2, the bpn = 4 page, then stage 2. The value 4 stays distinct from
             ' Kaidate + 1 only while Kaidate is below 3.
-            If 印刷順4_2 = 1 Then
+            If bpk = 1 Then
                 平面図A3見出し描画(e.Graphics)
                 書式設定12()
                 床面積算定図描画1(e.Graphics)
@@ -1765,60 +1749,60 @@ Print_Page5_1:
                 床面積算定図描画3(e.Graphics)
                 床面積算定表描画(e.Graphics)
                 書式設定8()
-                If 印刷階順 = Kaidate + 1 Then
-                    印刷階順 = 4
-                    印刷順4_2 = 1
+                If bpn = Kaidate + 1 Then
+                    bpn = 4
+                    bpk = 1
                     e.HasMorePages = True  'ページあまりあり
                     Exit Sub
                 End If
-                If 印刷階順 = 4 Then
-                    印刷階順 = 1
-                    印刷順4_2 = 2
+                If bpn = 4 Then
+                    bpn = 1
+                    bpk = 2
                     e.HasMorePages = True  'ページあまりあり
                     Exit Sub
                 End If
-                印刷順4_2 = 1
-                印刷階順 = 印刷階順 + 1
+                bpk = 1
+                bpn = bpn + 1
                 e.HasMorePages = True  'ページあまりあり
                 Exit Sub
-            ElseIf 印刷順4_2 = 2 Then
+            ElseIf bpk = 2 Then
                 平面図A3見出し描画(e.Graphics)
                 床面積算定図描画1(e.Graphics)
                 床面積算定図描画2(e.Graphics)
                 床面積算定図描画3(e.Graphics)
                 床面積算定表描画(e.Graphics)
-                ' Outside KeisanHoho 11 with 建物重量選択Chk, 印刷階順 is set to Kaidate + 1, so stage 2
+                ' Outside KeisanHoho 11 with 建物重量選択Chk, bpn is set to Kaidate + 1, so stage 2
                 ' is a single page. Otherwise stage 2 runs once per floor. Example: Kaidate =
                 ' 1 gives two pages.
                 If KeisanHoho = 11 And 建物重量選択Chk = True Then
                 Else
-                    印刷階順 = Kaidate + 1
+                    bpn = Kaidate + 1
                 End If
-                If 印刷階順 = Kaidate + 1 Then
-                    印刷階順 = 1
+                If bpn = Kaidate + 1 Then
+                    bpn = 1
                     印刷順4_1 = 1
-                    印刷順4_2 = 1
+                    bpk = 1
                     If Check柱負担面積図.Checked = True Then
-                        印刷順4_2 = 1
+                        bpk = 1
                         印刷順4_1 = 5
                         e.HasMorePages = True  'ページあまりあり
                     ElseIf Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
-                        印刷順3 = 100
+                        bph = 100
                         表紙印刷順 = 100
-                        印刷順4_2 = 100
+                        bpk = 100
                         印刷順4_1 = 100
-                        印刷階順 = 100
-                        縮尺 = 100
+                        bpn = 100
+                        brj = 100
                         YukaKukakuHoko = 100
-                        頁数 = 1
+                        btg = 1
                         PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                         e.HasMorePages = False
-                        KENKOKU_HAJI_FLG = 0
+                        bqg = 0
                     ElseIf Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                         目次ページカウント = 0
                         For k = 1 To 30
-                            If (Val(SS(k)) > 0) And (目次ページカウント < Val(SS(k))) Then
-                                目次ページカウント = Val(SS(k))
+                            If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
+                                目次ページカウント = Val(bth(k))
                             End If
                         Next
                         If Check性能床倍率.Checked = True Then
@@ -1829,27 +1813,27 @@ Print_Page5_1:
                             表紙印刷順 = 表紙印刷順 + 1
                             e.HasMorePages = True  'ページあまりあり
                         Else
-                            印刷順3 = 100
+                            bph = 100
                             表紙印刷順 = 100
-                            印刷順4_2 = 100
+                            bpk = 100
                             印刷順4_1 = 100
-                            印刷階順 = 100
-                            縮尺 = 100
+                            bpn = 100
+                            brj = 100
                             YukaKukakuHoko = 100
-                            頁数 = 1
+                            btg = 1
                             PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                             e.HasMorePages = False
-                            KENKOKU_HAJI_FLG = 0
+                            bqg = 0
                         End If
                     Else
                         表紙印刷順 = 表紙印刷順 + 1
-                        縮尺 = 1
+                        brj = 1
                         印刷順4_1 = 1
                         e.HasMorePages = True  'ページあまりあり
                     End If
                 Else
-                    印刷順4_2 = 2
-                    印刷階順 = 印刷階順 + 1
+                    bpk = 2
+                    bpn = bpn + 1
                     e.HasMorePages = True  'ページあまりあり
                 End If
             End If
@@ -1879,31 +1863,31 @@ Print_Page5_1:
             Call 床面積算定図描画3(e.Graphics)
             Call 床面積算定表描画(e.Graphics)
             Call 書式設定8()
-            ' After the last floor, 印刷順4_1 and 印刷順4_2 return to 1 and 縮尺 to 1 for the next
+            ' After the last floor, 印刷順4_1 and bpk return to 1 and brj to 1 for the next
             ' section.
-            If 印刷階順 = Kaidate + 1 Then
-                印刷階順 = 1
+            If bpn = Kaidate + 1 Then
+                bpn = 1
                 印刷順4_1 = 1
-                印刷順4_2 = 1
+                bpk = 1
                 If Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
-                    印刷順3 = 100
+                    bph = 100
                     表紙印刷順 = 100
-                    印刷順4_2 = 100
+                    bpk = 100
                     印刷順4_1 = 100
-                    印刷階順 = 100
-                    縮尺 = 100
+                    bpn = 100
+                    brj = 100
                     YukaKukakuHoko = 100
-                    頁数 = 1
+                    btg = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
-                    KENKOKU_HAJI_FLG = 0
+                    bqg = 0
                     Exit Sub
                 End If
                 If Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                     目次ページカウント = 0
                     For k = 1 To 30
-                        If (Val(SS(k)) > 0) And (目次ページカウント < Val(SS(k))) Then
-                            目次ページカウント = Val(SS(k))
+                        If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
+                            目次ページカウント = Val(bth(k))
                         End If
                     Next
                     If Check性能床倍率.Checked = True Then
@@ -1915,26 +1899,26 @@ Print_Page5_1:
                         e.HasMorePages = True  'ページあまりあり
                         Exit Sub
                     End If
-                    印刷順3 = 100
+                    bph = 100
                     表紙印刷順 = 100
-                    印刷順4_2 = 100
+                    bpk = 100
                     印刷順4_1 = 100
-                    印刷階順 = 100
-                    縮尺 = 100
+                    bpn = 100
+                    brj = 100
                     YukaKukakuHoko = 100
-                    頁数 = 1
+                    btg = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
-                    KENKOKU_HAJI_FLG = 0
+                    bqg = 0
                     Exit Sub
                 End If
                 表紙印刷順 = 表紙印刷順 + 1
-                縮尺 = 1
+                brj = 1
                 印刷順4_1 = 1
                 e.HasMorePages = True  'ページあまりあり
                 Exit Sub
             End If
-            印刷階順 = 印刷階順 + 1
+            bpn = bpn + 1
             e.HasMorePages = True  'ページあまりあり
             Exit Sub
 
@@ -1945,41 +1929,41 @@ Print_Page5_1:
             End If
 
             ' Radio簡易計算 on maincad picks the heading, format and drawing variant. Both
-            ' variants record SS(2) the same way.
+            ' variants record bth(2) the same way.
             If My.Forms.maincad.Radio簡易計算.Checked = True Then '簡易計算ボタンチェック
                 立面図見出し描画1(e.Graphics)
                 書式設定4()
-                If SS(2) = 0 Then
-                    SS(2) = 頁数 - 1
+                If bth(2) = 0 Then
+                    bth(2) = btg - 1
                 End If
                 立面図描画1(e.Graphics)
             Else
                 立面図見出し描画2(e.Graphics)
                 書式設定6()
-                If SS(2) = 0 Then
-                    SS(2) = 頁数 - 1
+                If bth(2) = 0 Then
+                    bth(2) = btg - 1
                 End If
                 立面図描画2(e.Graphics)
             End If
             If Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
-                印刷順3 = 100
+                bph = 100
                 表紙印刷順 = 100
-                印刷順4_2 = 100
+                bpk = 100
                 印刷順4_1 = 100
-                印刷階順 = 100
-                縮尺 = 100
+                bpn = 100
+                brj = 100
                 YukaKukakuHoko = 100
-                頁数 = 1
+                btg = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
-                KENKOKU_HAJI_FLG = 0
+                bqg = 0
                 Exit Sub
             End If
             If Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                 目次ページカウント = 0
                 For k = 1 To 30
-                    If (Val(SS(k)) > 0) And (目次ページカウント < Val(SS(k))) Then
-                        目次ページカウント = Val(SS(k))
+                    If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
+                        目次ページカウント = Val(bth(k))
                     End If
                 Next
                 If Check性能床倍率.Checked = True Then
@@ -1991,17 +1975,17 @@ Print_Page5_1:
                     e.HasMorePages = True  'ページあまりあり
                     Exit Sub
                 End If
-                印刷順3 = 100
+                bph = 100
                 表紙印刷順 = 100
-                印刷順4_2 = 100
+                bpk = 100
                 印刷順4_1 = 100
-                印刷階順 = 100
-                縮尺 = 100
+                bpn = 100
+                brj = 100
                 YukaKukakuHoko = 100
-                頁数 = 1
+                btg = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
-                KENKOKU_HAJI_FLG = 0
+                bqg = 0
                 Exit Sub
             End If
             表紙印刷順 = 表紙印刷順 + 1
@@ -2018,21 +2002,21 @@ Print_Page5_1:
             書式設定3()
             壁量計算見出し描画(e.Graphics)
             書式設定2()
-            ' A section's page number goes into SS only on its first page, while the slot is
-            ' still 0, as 頁数 - 1. These values are what the contents count scans.
-            If SS(3) = 0 Then
-                SS(3) = 頁数 - 1
+            ' A section's page number goes into bth only on its first page, while the slot is
+            ' still 0, as btg - 1. These values are what the contents count scans.
+            If bth(3) = 0 Then
+                bth(3) = btg - 1
             End If
             壁量計算X描画(e.Graphics)
             ' After the X pages of all floors, 印刷順4_1 = 2 starts the Y pages from floor 1.
-            If 印刷階順 = Kaidate + 1 Then
-                印刷順4_2 = 1
-                印刷階順 = 1
+            If bpn = Kaidate + 1 Then
+                bpk = 1
+                bpn = 1
                 印刷順4_1 = 2
                 e.HasMorePages = True  'ページあまりあり
                 Exit Sub
             End If
-            印刷階順 = 印刷階順 + 1
+            bpn = bpn + 1
             e.HasMorePages = True  'ページあまりあり
             Exit Sub
 
@@ -2048,12 +2032,12 @@ Print_Page5_1:
             Call 書式設定13()
             Call 壁量計算Y描画(e.Graphics)
             Call 書式設定7()
-            ' Each floor takes two pages. 印刷順4_2 alternates between 1 and 2, and the floor
+            ' Each floor takes two pages. bpk alternates between 1 and 2, and the floor
             ' advances only after 2. The Y pages end on the second page of floor Kaidate + 1.
             ' Next comes sub-page 3 if 偏心率 is ticked, else 4 if 壁率比 is ticked, else 5.
-            If 印刷階順 = Kaidate + 1 And 印刷順4_2 = 2 Then
-                印刷順4_2 = 1
-                印刷階順 = 1
+            If bpn = Kaidate + 1 And bpk = 2 Then
+                bpk = 1
+                bpn = 1
                 If Check偏心率.Checked = True Then
                     印刷順4_1 = 3
                     e.HasMorePages = True  'ページあまりあり
@@ -2068,11 +2052,11 @@ Print_Page5_1:
                 e.HasMorePages = True  'ページあまりあり
                 Exit Sub
             End If
-            If 印刷順4_2 = 1 Then
-                印刷順4_2 = 2
+            If bpk = 1 Then
+                bpk = 2
             Else
-                印刷順4_2 = 1
-                印刷階順 = 印刷階順 + 1
+                bpk = 1
+                bpn = bpn + 1
             End If
             e.HasMorePages = True  'ページあまりあり
             Exit Sub
@@ -2107,14 +2091,14 @@ Print_Page5_1:
             納まり詳細描画2(e.Graphics)
             ' The last floor of the detail pages moves on to sub-page 5, the last sub-page of
             ' this section.
-            If 印刷階順 = Kaidate + 1 Then
-                印刷階順 = 1
-                印刷順4_2 = 1
+            If bpn = Kaidate + 1 Then
+                bpn = 1
+                bpk = 1
                 印刷順4_1 = 5
                 e.HasMorePages = True  'ページあまりあり
                 Exit Sub
             End If
-            印刷階順 = 印刷階順 + 1
+            bpn = bpn + 1
             e.HasMorePages = True  'ページあまりあり
             Exit Sub
 
@@ -2125,8 +2109,8 @@ Print_Page5_1:
 
             壁量計算表見出し描画(e.Graphics)
             納まり詳細描画1(e.Graphics)
-            印刷順4_2 = 2
-            ' 詳細1 leaves 印刷階順 alone and sets 印刷順4_2 = 2. The next call re-evaluates 柱数Ｘ for
+            bpk = 2
+            ' 詳細1 leaves bpn alone and sets bpk = 2. The next call re-evaluates boz for
             ' the same floor and lands on 詳細２.
             e.HasMorePages = True  'ページあまりあり
             Exit Sub
@@ -2138,14 +2122,14 @@ Print_Page5_1:
 
             壁量計算表見出し描画(e.Graphics)
             納まり詳細描画2(e.Graphics)
-            If 印刷階順 = Kaidate + 1 Then
-                印刷階順 = 1
-                印刷順4_2 = 1
+            If bpn = Kaidate + 1 Then
+                bpn = 1
+                bpk = 1
                 印刷順4_1 = 5
                 e.HasMorePages = True  'ページあまりあり
                 Exit Sub
             End If
-            印刷階順 = 印刷階順 + 1
+            bpn = bpn + 1
             e.HasMorePages = True  'ページあまりあり
             Exit Sub
 
@@ -2156,42 +2140,42 @@ Print_Page5_1:
 
             壁量計算表見出し描画(e.Graphics)
             書式設定11()
-            If SS(21) = 0 Then
-                SS(21) = 頁数 - 1
+            If bth(21) = 0 Then
+                bth(21) = btg - 1
             End If
             書式設定8()
-            If 印刷順4_2 = 1 Then
+            If bpk = 1 Then
                 準耐力壁等計算描画1(e.Graphics)
                 ' A second page (準耐力壁等計算描画2) is printed only when TaiSinTokyu is above 1 or
-                ' TaiHuTokyu is 2. That page resets 印刷順4_2 to 1.
+                ' TaiHuTokyu is 2. That page resets bpk to 1.
                 If TaiSinTokyu > 1 Or TaiHuTokyu = 2 Then
-                    印刷順4_2 = 2
+                    bpk = 2
                     e.HasMorePages = True  'ページあまりあり
                     Exit Sub
                 End If
-            ElseIf 印刷順4_2 = 2 Then
+            ElseIf bpk = 2 Then
                 準耐力壁等計算描画2(e.Graphics)
-                印刷順4_2 = 1
+                bpk = 1
             End If
             If Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
-                印刷順3 = 100
+                bph = 100
                 表紙印刷順 = 100
-                印刷順4_2 = 100
+                bpk = 100
                 印刷順4_1 = 100
-                印刷階順 = 100
-                縮尺 = 100
+                bpn = 100
+                brj = 100
                 YukaKukakuHoko = 100
-                頁数 = 1
+                btg = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
-                KENKOKU_HAJI_FLG = 0
+                bqg = 0
                 Exit Sub
             End If
             If Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                 目次ページカウント = 0
                 For k = 1 To 30
-                    If (Val(SS(k)) > 0) And (目次ページカウント < Val(SS(k))) Then
-                        目次ページカウント = Val(SS(k))
+                    If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
+                        目次ページカウント = Val(bth(k))
                     End If
                 Next
                 If Check性能床倍率.Checked = True Then
@@ -2203,23 +2187,23 @@ Print_Page5_1:
                     e.HasMorePages = True  'ページあまりあり
                     Exit Sub
                 End If
-                印刷順3 = 100
+                bph = 100
                 表紙印刷順 = 100
-                印刷順4_2 = 100
+                bpk = 100
                 印刷順4_1 = 100
-                印刷階順 = 100
-                縮尺 = 100
+                bpn = 100
+                brj = 100
                 YukaKukakuHoko = 100
-                頁数 = 1
+                btg = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
-                KENKOKU_HAJI_FLG = 0
+                bqg = 0
                 Exit Sub
             End If
             表紙印刷順 = 表紙印刷順 + 1
             印刷順4_1 = 1
-            印刷順4_2 = 1
-            印刷階順 = 1
+            bpk = 1
+            bpn = 1
             e.HasMorePages = True  'ページあまりあり
             Exit Sub
 
@@ -2229,8 +2213,8 @@ Print_Page5_1:
             End If
 
             計算書見出し描画(e.Graphics)
-            If SS(25) = 0 Then
-                SS(25) = 頁数 - 1
+            If bth(25) = 0 Then
+                bth(25) = btg - 1
             End If
             If 印刷順4_1 = 1 Then
                 壁量係数計算描画1(e.Graphics)
@@ -2252,24 +2236,24 @@ Print_Page5_1:
             End If
 壁量係数計算判定:
             If Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
-                印刷順3 = 100
+                bph = 100
                 表紙印刷順 = 100
-                印刷順4_2 = 100
+                bpk = 100
                 印刷順4_1 = 100
-                印刷階順 = 100
-                縮尺 = 100
+                bpn = 100
+                brj = 100
                 YukaKukakuHoko = 100
-                頁数 = 1
+                btg = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
-                KENKOKU_HAJI_FLG = 0
+                bqg = 0
                 Exit Sub
             End If
             If Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                 目次ページカウント = 0
                 For k = 1 To 30
-                    If (Val(SS(k)) > 0) And (目次ページカウント < Val(SS(k))) Then
-                        目次ページカウント = Val(SS(k))
+                    If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
+                        目次ページカウント = Val(bth(k))
                     End If
                 Next
                 If Check性能床倍率.Checked = True Then
@@ -2281,17 +2265,17 @@ Print_Page5_1:
                     e.HasMorePages = True  'ページあまりあり
                     Exit Sub
                 End If
-                印刷順3 = 100
+                bph = 100
                 表紙印刷順 = 100
-                印刷順4_2 = 100
+                bpk = 100
                 印刷順4_1 = 100
-                印刷階順 = 100
-                縮尺 = 100
+                bpn = 100
+                brj = 100
                 YukaKukakuHoko = 100
-                頁数 = 1
+                btg = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
-                KENKOKU_HAJI_FLG = 0
+                bqg = 0
                 Exit Sub
             End If
             表紙印刷順 = 表紙印刷順 + 1
@@ -2306,8 +2290,8 @@ Print_Page5_1:
             End If
 
             計算書見出し描画(e.Graphics)
-            If SS(26) = 0 Then
-                SS(26) = 頁数 - 1
+            If bth(26) = 0 Then
+                bth(26) = btg - 1
             End If
             ' Up to three pages. Page 1 picks 柱小径描画1 or 2 by Radio建物重量1, page 2 draws 柱小径描画3,
             ' and page 3 (柱小径描画4) appears only when 柱負担5印刷 is ticked.
@@ -2334,24 +2318,24 @@ Print_Page5_1:
             End If
 
             If Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
-                印刷順3 = 100
+                bph = 100
                 表紙印刷順 = 100
-                印刷順4_2 = 100
+                bpk = 100
                 印刷順4_1 = 100
-                印刷階順 = 100
-                縮尺 = 100
+                bpn = 100
+                brj = 100
                 YukaKukakuHoko = 100
-                頁数 = 1
+                btg = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
-                KENKOKU_HAJI_FLG = 0
+                bqg = 0
                 Exit Sub
             End If
             If Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                 目次ページカウント = 0
                 For k = 1 To 30
-                    If (Val(SS(k)) > 0) And (目次ページカウント < Val(SS(k))) Then
-                        目次ページカウント = Val(SS(k))
+                    If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
+                        目次ページカウント = Val(bth(k))
                     End If
                 Next
                 If Check性能床倍率.Checked = True Then
@@ -2363,17 +2347,17 @@ Print_Page5_1:
                     e.HasMorePages = True  'ページあまりあり
                     Exit Sub
                 End If
-                印刷順3 = 100
+                bph = 100
                 表紙印刷順 = 100
-                印刷順4_2 = 100
+                bpk = 100
                 印刷順4_1 = 100
-                印刷階順 = 100
-                縮尺 = 100
+                bpn = 100
+                brj = 100
                 YukaKukakuHoko = 100
-                頁数 = 1
+                btg = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
-                KENKOKU_HAJI_FLG = 0
+                bqg = 0
                 Exit Sub
             End If
             表紙印刷順 = 表紙印刷順 + 1
@@ -2389,8 +2373,8 @@ Print_Page5_1:
 
             軸組図X見出し描画(e.Graphics)
             書式設定4()
-            If SS(4) = 0 Then
-                SS(4) = 頁数 - 1
+            If bth(4) = 0 Then
+                bth(4) = btg - 1
             End If
             ' Each pass draws one frame line. JikuHyoji = 1 is set before the shared 軸組図
             ' routines and tested again below.
@@ -2406,23 +2390,23 @@ Print_Page5_1:
                 KENKOKU_SETUGO_COUNT = CInt(KenkokuSetugoCount)
                 ' The entries counted in KenkokuSetugoCount are drawn at most 25 per page.
                 ' With the flag at 0 and fewer than 26, all are drawn from index 0. At 26 or
-                ' more, the first pass limits the count to 25 and sets KENKOKU_HAJI_FLG to 1.
-                ' The next pass restores the full count with KENKOKU_HAJI_SEQ = 25 and clears
+                ' more, the first pass limits the count to 25 and sets bqg to 1.
+                ' The next pass restores the full count with bqi = 25 and clears
                 ' the flag. Example: 40 entries give count 25 and seq 0, then count 40 and seq
                 ' 25. These branches cover counts below 51 only.
-                If KENKOKU_SETUGO_COUNT < 26 And KENKOKU_HAJI_FLG = 0 Then
+                If KENKOKU_SETUGO_COUNT < 26 And bqg = 0 Then
                     KenkokuSetugoCount = KENKOKU_SETUGO_COUNT
-                    KENKOKU_HAJI_SEQ = 0
+                    bqi = 0
                     KENKOKU_SETUGO_FLG = True
-                ElseIf KENKOKU_SETUGO_COUNT >= 26 And KENKOKU_HAJI_FLG = 0 Then
+                ElseIf KENKOKU_SETUGO_COUNT >= 26 And bqg = 0 Then
                     KenkokuSetugoCount = 25
-                    KENKOKU_HAJI_SEQ = 0
-                    KENKOKU_HAJI_FLG = 1
-                ElseIf KENKOKU_SETUGO_COUNT >= 26 And KENKOKU_SETUGO_COUNT < 51 And KENKOKU_HAJI_FLG = 1 Then
+                    bqi = 0
+                    bqg = 1
+                ElseIf KENKOKU_SETUGO_COUNT >= 26 And KENKOKU_SETUGO_COUNT < 51 And bqg = 1 Then
                     KenkokuSetugoCount = KENKOKU_SETUGO_COUNT
-                    KENKOKU_HAJI_SEQ = 25
+                    bqi = 25
                     KENKOKU_SETUGO_FLG = True
-                    KENKOKU_HAJI_FLG = 0
+                    bqg = 0
                 End If
                 軸組図部材描画(e.Graphics)
 
@@ -2446,44 +2430,44 @@ Print_Page5_1:
                 ' A nonzero SETUGO_NASHI ends this section after the current page, with no
                 ' search for further frame lines.
                 If SETUGO_NASHI <> 0 Then
-                    印刷階順 = 1
+                    bpn = 1
                     Exit Do
                 End If
                 ' Looks for the next frame line after YTori. It takes the first SinData row
                 ' with column 0 = 2, column 7 = 2 and column 9 = YTori + 1, then YTori + 2,
                 ' and so on up to YSinCount. Example: YTori 3 with matching rows at 5 and 7
-                ' selects 5. 印刷階順 = 2 here only flags that more pages of this section follow.
+                ' selects 5. bpn = 2 here only flags that more pages of this section follow.
                 If JikuHyoji = 1 And YTori < YSinCount Then
                     For ly As Object = 1 To YSinCount - YTori
                         For ii = 1 To SinCount
                             If SinData(ii, 0) = 2 And SinData(ii, 7) = 2 And YTori + ly = SinData(ii, 9) Then
                                 YTori = SinData(ii, 9)
-                                KENKOKU_HAJI_FLG = 0
+                                bqg = 0
                                 KENKOKU_SETUGO_FLG = False
-                                印刷階順 = 2
+                                bpn = 2
                                 GoTo 軸組Ｘ改ページ
                             End If
                         Next
                     Next
                 End If
-                印刷階順 = 1
+                bpn = 1
                 Exit Do
 軸組Ｘ改ページ:
-                ' With 改ページ_縮尺 = 0, a list still split (flag 1) ends the page here. The next
-                ' call redraws the same frame line with the second part. With 改ページ_縮尺 = 1, the
-                ' loop runs a second time on this page, 縮尺 1 then 2, and 縮尺 goes back to 1
+                ' With brk = 0, a list still split (flag 1) ends the page here. The next
+                ' call redraws the same frame line with the second part. With brk = 1, the
+                ' loop runs a second time on this page, brj 1 then 2, and brj goes back to 1
                 ' before leaving. Two drawings then share one page.
-                If 改ページ_縮尺 = 0 And KENKOKU_HAJI_FLG = 1 Then
+                If brk = 0 And bqg = 1 Then
                     e.HasMorePages = True  'ページあまりあり
                     Exit Sub
                 End If
-                ' Any 縮尺 other than 1 or 2 leaves the loop after a single drawing.
-                If 改ページ_縮尺 = 1 Then
-                    If 縮尺 = 2 Then
-                        縮尺 = 1
+                ' Any brj other than 1 or 2 leaves the loop after a single drawing.
+                If brk = 1 Then
+                    If brj = 2 Then
+                        brj = 1
                         Exit Do
-                    ElseIf 縮尺 = 1 Then
-                        縮尺 = 2
+                    ElseIf brj = 1 Then
+                        brj = 2
                     Else
                         Exit Do
                     End If
@@ -2492,31 +2476,31 @@ Print_Page5_1:
                 End If
             Loop
 
-            ' 印刷階順 = 2 is left by the frame-line search when another line remains. 表紙印刷順 is
+            ' bpn = 2 is left by the frame-line search when another line remains. 表紙印刷順 is
             ' kept, and the next call draws that line.
-            If 印刷階順 = 2 Then
+            If bpn = 2 Then
                 e.HasMorePages = True  'ページあまりあり
                 Exit Sub
             End If
-            ' When the X pages are done and a later section follows, 印刷階順, 縮尺 and 印刷順4_1
+            ' When the X pages are done and a later section follows, bpn, brj and 印刷順4_1
             ' return to 1, so that section starts on floor 1 at scale 1.
             If Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
-                印刷順3 = 100
+                bph = 100
                 表紙印刷順 = 100
-                印刷順4_2 = 100
+                bpk = 100
                 印刷順4_1 = 100
-                印刷階順 = 100
-                縮尺 = 100
+                bpn = 100
+                brj = 100
                 YukaKukakuHoko = 100
-                頁数 = 1
+                btg = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
-                KENKOKU_HAJI_FLG = 0
+                bqg = 0
             ElseIf Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                 目次ページカウント = 0
                 For k = 1 To 30
-                    If (Val(SS(k)) > 0) And (目次ページカウント < Val(SS(k))) Then
-                        目次ページカウント = Val(SS(k))
+                    If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
+                        目次ページカウント = Val(bth(k))
                     End If
                 Next
                 If Check性能床倍率.Checked = True Then
@@ -2527,22 +2511,22 @@ Print_Page5_1:
                     表紙印刷順 = 表紙印刷順 + 1
                     e.HasMorePages = True  'ページあまりあり
                 Else
-                    印刷順3 = 100
+                    bph = 100
                     表紙印刷順 = 100
-                    印刷順4_2 = 100
+                    bpk = 100
                     印刷順4_1 = 100
-                    印刷階順 = 100
-                    縮尺 = 100
+                    bpn = 100
+                    brj = 100
                     YukaKukakuHoko = 100
-                    頁数 = 1
+                    btg = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
-                    KENKOKU_HAJI_FLG = 0
+                    bqg = 0
                 End If
             Else
                 表紙印刷順 = 表紙印刷順 + 1
-                印刷階順 = 1
-                縮尺 = 1
+                bpn = 1
+                brj = 1
                 印刷順4_1 = 1
                 e.HasMorePages = True  'ページあまりあり
             End If
@@ -2571,8 +2555,8 @@ Print_Page5_1:
 
             軸組図Y見出し描画(e.Graphics)
             書式設定6()
-            If SS(5) = 0 Then
-                SS(5) = 頁数 - 1
+            If bth(5) = 0 Then
+                bth(5) = btg - 1
             End If
             ' JikuHyoji = 2 is set before the shared 軸組図 routines and tested again below.
             Do
@@ -2586,19 +2570,19 @@ Print_Page5_1:
                 '施工範囲1-50
                 KENKOKU_SETUGO_COUNT = CInt(KenkokuSetugoCount)
                 ' The same 25-per-page split as in the X section.
-                If KENKOKU_SETUGO_COUNT < 26 And KENKOKU_HAJI_FLG = 0 Then
+                If KENKOKU_SETUGO_COUNT < 26 And bqg = 0 Then
                     KenkokuSetugoCount = KENKOKU_SETUGO_COUNT
-                    KENKOKU_HAJI_SEQ = 0
+                    bqi = 0
                     KENKOKU_SETUGO_FLG = True
-                ElseIf KENKOKU_SETUGO_COUNT >= 26 And KENKOKU_HAJI_FLG = 0 Then
+                ElseIf KENKOKU_SETUGO_COUNT >= 26 And bqg = 0 Then
                     KenkokuSetugoCount = 25
-                    KENKOKU_HAJI_SEQ = 0
-                    KENKOKU_HAJI_FLG = 1
-                ElseIf KENKOKU_SETUGO_COUNT >= 26 And KENKOKU_SETUGO_COUNT < 51 And KENKOKU_HAJI_FLG = 1 Then
+                    bqi = 0
+                    bqg = 1
+                ElseIf KENKOKU_SETUGO_COUNT >= 26 And KENKOKU_SETUGO_COUNT < 51 And bqg = 1 Then
                     KenkokuSetugoCount = KENKOKU_SETUGO_COUNT
-                    KENKOKU_HAJI_SEQ = 25
+                    bqi = 25
                     KENKOKU_SETUGO_FLG = True
-                    KENKOKU_HAJI_FLG = 0
+                    bqg = 0
                 End If
                 軸組図部材描画(e.Graphics)
 
@@ -2616,7 +2600,7 @@ Print_Page5_1:
                 End If
 軸組Ｙ施工範囲:
                 If SETUGO_NASHI <> 0 Then
-                    印刷階順 = 1
+                    bpn = 1
                     Exit Do
                 End If
                 ' The same next-line search as in the X section, here over rows with column 0
@@ -2626,28 +2610,28 @@ Print_Page5_1:
                         For ii = 1 To SinCount
                             If SinData(ii, 0) = 1 And SinData(ii, 7) = 2 And XTori + lx = SinData(ii, 9) Then
                                 XTori = SinData(ii, 9)
-                                KENKOKU_HAJI_FLG = 0
+                                bqg = 0
                                 KENKOKU_SETUGO_FLG = False
-                                印刷階順 = 2
+                                bpn = 2
                                 GoTo 軸組Ｙ改ページ
                             End If
                         Next
                     Next
                 End If
-                印刷階順 = 1
+                bpn = 1
                 Exit Do
 軸組Ｙ改ページ:
                 ' The same page-break rule as in the X section.
-                If 改ページ_縮尺 = 0 And KENKOKU_HAJI_FLG = 1 Then
+                If brk = 0 And bqg = 1 Then
                     e.HasMorePages = True  'ページあまりあり
                     Exit Sub
                 End If
-                If 改ページ_縮尺 = 1 Then
-                    If 縮尺 = 2 Then
-                        縮尺 = 1
+                If brk = 1 Then
+                    If brj = 2 Then
+                        brj = 1
                         Exit Do
-                    ElseIf 縮尺 = 1 Then
-                        縮尺 = 2
+                    ElseIf brj = 1 Then
+                        brj = 2
                     Else
                         Exit Do
                     End If
@@ -2656,27 +2640,27 @@ Print_Page5_1:
                 End If
             Loop
 
-            If 印刷階順 = 2 Then
+            If bpn = 2 Then
                 e.HasMorePages = True  'ページあまりあり
                 Exit Sub
             End If
             If Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
-                印刷順3 = 100
+                bph = 100
                 表紙印刷順 = 100
-                印刷順4_2 = 100
+                bpk = 100
                 印刷順4_1 = 100
-                印刷階順 = 100
-                縮尺 = 100
+                bpn = 100
+                brj = 100
                 YukaKukakuHoko = 100
-                頁数 = 1
+                btg = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
-                KENKOKU_HAJI_FLG = 0
+                bqg = 0
             ElseIf Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                 目次ページカウント = 0
                 For k = 1 To 30
-                    If (Val(SS(k)) > 0) And (目次ページカウント < Val(SS(k))) Then
-                        目次ページカウント = Val(SS(k))
+                    If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
+                        目次ページカウント = Val(bth(k))
                     End If
                 Next
                 If Check性能床倍率.Checked = True Then
@@ -2687,22 +2671,22 @@ Print_Page5_1:
                     表紙印刷順 = 表紙印刷順 + 1
                     e.HasMorePages = True  'ページあまりあり
                 Else
-                    印刷順3 = 100
+                    bph = 100
                     表紙印刷順 = 100
-                    印刷順4_2 = 100
+                    bpk = 100
                     印刷順4_1 = 100
-                    印刷階順 = 100
-                    縮尺 = 100
+                    bpn = 100
+                    brj = 100
                     YukaKukakuHoko = 100
-                    頁数 = 1
+                    btg = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
-                    KENKOKU_HAJI_FLG = 0
+                    bqg = 0
                 End If
             Else
                 表紙印刷順 = 表紙印刷順 + 1
-                印刷階順 = 1
-                縮尺 = 1
+                bpn = 1
+                brj = 1
                 印刷順4_1 = 1
                 e.HasMorePages = True  'ページあまりあり
             End If
@@ -2732,8 +2716,8 @@ Print_Page5_1:
             If 印刷順4_1 = 1 Then
                 軸組図斜め見出し描画1(e.Graphics)
                 書式設定2()
-                If SS(20) = 0 Then
-                    SS(20) = 頁数 - 1
+                If bth(20) = 0 Then
+                    bth(20) = btg - 1
                 End If
                 図要素描画18(e.Graphics)
                 図要素描画03(e.Graphics)
@@ -2765,19 +2749,19 @@ Print_Page5_1:
 
                 '施工範囲1-50
                 KENKOKU_SETUGO_COUNT = CInt(KenkokuSetugoCount)
-                If KENKOKU_SETUGO_COUNT < 26 And KENKOKU_HAJI_FLG = 0 Then
+                If KENKOKU_SETUGO_COUNT < 26 And bqg = 0 Then
                     KenkokuSetugoCount = KENKOKU_SETUGO_COUNT
-                    KENKOKU_HAJI_SEQ = 0
+                    bqi = 0
                     KENKOKU_SETUGO_FLG = True
-                ElseIf KENKOKU_SETUGO_COUNT >= 26 And KENKOKU_HAJI_FLG = 0 Then
+                ElseIf KENKOKU_SETUGO_COUNT >= 26 And bqg = 0 Then
                     KenkokuSetugoCount = 25
-                    KENKOKU_HAJI_SEQ = 0
-                    KENKOKU_HAJI_FLG = 1
-                ElseIf KENKOKU_SETUGO_COUNT >= 26 And KENKOKU_SETUGO_COUNT < 51 And KENKOKU_HAJI_FLG = 1 Then
+                    bqi = 0
+                    bqg = 1
+                ElseIf KENKOKU_SETUGO_COUNT >= 26 And KENKOKU_SETUGO_COUNT < 51 And bqg = 1 Then
                     KenkokuSetugoCount = KENKOKU_SETUGO_COUNT
-                    KENKOKU_HAJI_SEQ = 25
+                    bqi = 25
                     KENKOKU_SETUGO_FLG = True
-                    KENKOKU_HAJI_FLG = 0
+                    bqg = 0
                 End If
                 軸組図部材描画(e.Graphics)
 
@@ -2798,52 +2782,52 @@ Print_Page5_1:
                 If SETUGO_NASHI <> 0 Then
                     Exit Sub
                 End If
-                ' Moves to the next NanameSinData row, and 印刷階順 = 2 marks that another frame
+                ' Moves to the next NanameSinData row, and bpn = 2 marks that another frame
                 ' page follows. When NTori reaches NanameSinCount, the section ends.
                 If NTori < NanameSinCount Then
                     NTori = NTori + 1
-                    KENKOKU_HAJI_FLG = 0
+                    bqg = 0
                     KENKOKU_SETUGO_FLG = False
-                    印刷階順 = 2
+                    bpn = 2
                 Else
-                    印刷階順 = 1
+                    bpn = 1
                     Exit Do
                 End If
 軸組斜め改ページ:
-                ' With 改ページ_縮尺 = 1, the loop draws a second frame on the same page at 縮尺 2,
-                ' then returns 縮尺 to 1.
-                If 改ページ_縮尺 = 1 And 縮尺 = 2 Then
-                    縮尺 = 1
+                ' With brk = 1, the loop draws a second frame on the same page at brj 2,
+                ' then returns brj to 1.
+                If brk = 1 And brj = 2 Then
+                    brj = 1
                     Exit Do
                 End If
-                If 改ページ_縮尺 = 1 And 縮尺 = 1 Then
-                    縮尺 = 2
+                If brk = 1 And brj = 1 Then
+                    brj = 2
                 Else
                     Exit Do
                 End If
             Loop
 
-            If 印刷階順 = 2 Then
+            If bpn = 2 Then
                 e.HasMorePages = True  'ページあまりあり
                 Exit Sub
             End If
             If CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
-                印刷順3 = 100
+                bph = 100
                 表紙印刷順 = 100
-                印刷順4_2 = 100
+                bpk = 100
                 印刷順4_1 = 100
-                印刷階順 = 100
-                縮尺 = 100
+                bpn = 100
+                brj = 100
                 YukaKukakuHoko = 100
-                頁数 = 1
+                btg = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
-                KENKOKU_HAJI_FLG = 0
+                bqg = 0
             ElseIf CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                 目次ページカウント = 0
                 For k = 1 To 30
-                    If (Val(SS(k)) > 0) And (目次ページカウント < Val(SS(k))) Then
-                        目次ページカウント = Val(SS(k))
+                    If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
+                        目次ページカウント = Val(bth(k))
                     End If
                 Next
                 If Check性能床倍率.Checked = True Then
@@ -2854,25 +2838,25 @@ Print_Page5_1:
                     表紙印刷順 = 表紙印刷順 + 1
                     e.HasMorePages = True  'ページあまりあり
                 Else
-                    印刷順3 = 100
+                    bph = 100
                     表紙印刷順 = 100
-                    印刷順4_2 = 100
+                    bpk = 100
                     印刷順4_1 = 100
-                    印刷階順 = 100
-                    縮尺 = 100
+                    bpn = 100
+                    brj = 100
                     YukaKukakuHoko = 100
-                    頁数 = 1
+                    btg = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
-                    KENKOKU_HAJI_FLG = 0
+                    bqg = 0
                 End If
             Else
                 印刷順4_1 = 1
                 表紙印刷順 = 表紙印刷順 + 1
-                印刷階順 = 1
+                bpn = 1
                 ' NTori goes back to 1 only on this branch, where later sections remain.
                 NTori = 1
-                縮尺 = 1
+                brj = 1
                 e.HasMorePages = True  'ページあまりあり
             End If
             Exit Sub
@@ -2885,41 +2869,41 @@ N値計算印刷:
 
             N値計算見出し描画(e.Graphics)
             書式設定12()
-            If SS(6) = 0 Then
-                SS(6) = 頁数 - 1
+            If bth(6) = 0 Then
+                bth(6) = btg - 1
             End If
             書式設定7()
             N値計算描画(e.Graphics)
-            ' When KENKOKU_HAJI_FLG is 1 after N値計算描画, the floor continues on the next page
-            ' and 印刷階順 is not advanced.
-            If KENKOKU_HAJI_FLG = 1 Then
+            ' When bqg is 1 after N値計算描画, the floor continues on the next page
+            ' and bpn is not advanced.
+            If bqg = 1 Then
                 e.HasMorePages = True  'ページあまりあり
                 Exit Sub
             End If
             ' After the last floor, 平面図金物 leads to sub-page 2 from floor 1. Case 11 then
             ' routes it either to the plan or, in A3 mode, to the page reservation.
-            If 印刷階順 = Kaidate + 1 Then
+            If bpn = Kaidate + 1 Then
                 If Check平面図金物.Checked = True Then
-                    印刷階順 = 1
+                    bpn = 1
                     印刷順4_1 = 2
                     e.HasMorePages = True  'ページあまりあり
                 ElseIf Check補足説明.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
-                    印刷順3 = 100
+                    bph = 100
                     表紙印刷順 = 100
-                    印刷順4_2 = 100
+                    bpk = 100
                     印刷順4_1 = 100
-                    印刷階順 = 100
-                    縮尺 = 100
+                    bpn = 100
+                    brj = 100
                     YukaKukakuHoko = 100
-                    頁数 = 1
+                    btg = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
-                    KENKOKU_HAJI_FLG = 0
+                    bqg = 0
                 ElseIf Check補足説明.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                     目次ページカウント = 0
                     For k = 1 To 30
-                        If (Val(SS(k)) > 0) And (目次ページカウント < Val(SS(k))) Then
-                            目次ページカウント = Val(SS(k))
+                        If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
+                            目次ページカウント = Val(bth(k))
                         End If
                     Next
                     If Check性能床倍率.Checked = True Then
@@ -2930,26 +2914,26 @@ N値計算印刷:
                         表紙印刷順 = 表紙印刷順 + 1
                         e.HasMorePages = True  'ページあまりあり
                     Else
-                        印刷順3 = 100
+                        bph = 100
                         表紙印刷順 = 100
-                        印刷順4_2 = 100
+                        bpk = 100
                         印刷順4_1 = 100
-                        印刷階順 = 100
-                        縮尺 = 100
+                        bpn = 100
+                        brj = 100
                         YukaKukakuHoko = 100
-                        頁数 = 1
+                        btg = 1
                         PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                         e.HasMorePages = False
-                        KENKOKU_HAJI_FLG = 0
+                        bqg = 0
                     End If
                 Else
-                    印刷階順 = 1
+                    bpn = 1
                     印刷順4_1 = 1
                     表紙印刷順 = 表紙印刷順 + 1
                     e.HasMorePages = True  'ページあまりあり
                 End If
             Else
-                印刷階順 = 印刷階順 + 1
+                bpn = bpn + 1
                 e.HasMorePages = True  'ページあまりあり
             End If
             Exit Sub
@@ -2963,12 +2947,12 @@ N値計算印刷:
             書式設定7()
             金物平面図見出し描画(e.Graphics)
             書式設定11()
-            ' SS(6) is shared with the N値 table, so when both are printed it keeps the table's
+            ' bth(6) is shared with the N値 table, so when both are printed it keeps the table's
             ' page.
-            If SS(6) = 0 Then
-                SS(6) = 頁数 - 1
+            If bth(6) = 0 Then
+                bth(6) = btg - 1
             End If
-            印刷順3 = 1
+            bph = 1
             金物描画Chk = True
             金物平面図枠描画(e.Graphics)
             図要素描画03(e.Graphics)
@@ -2982,26 +2966,26 @@ N値計算印刷:
             図要素描画12(e.Graphics)
             耐風描画Chk = False
             金物描画Chk = False
-            If 印刷階順 = Kaidate + 1 Then
+            If bpn = Kaidate + 1 Then
                 If Check補足説明.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
-                    印刷順3 = 100
+                    bph = 100
                     表紙印刷順 = 100
-                    印刷順4_2 = 100
+                    bpk = 100
                     印刷順4_1 = 100
-                    印刷階順 = 100
-                    縮尺 = 100
+                    bpn = 100
+                    brj = 100
                     YukaKukakuHoko = 100
-                    頁数 = 1
+                    btg = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
-                    KENKOKU_HAJI_FLG = 0
+                    bqg = 0
                     Exit Sub
                 End If
                 If Check補足説明.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                     目次ページカウント = 0
                     For k = 1 To 30
-                        If (Val(SS(k)) > 0) And (目次ページカウント < Val(SS(k))) Then
-                            目次ページカウント = Val(SS(k))
+                        If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
+                            目次ページカウント = Val(bth(k))
                         End If
                     Next
                     If Check性能床倍率.Checked = True Then
@@ -3013,26 +2997,26 @@ N値計算印刷:
                         e.HasMorePages = True  'ページあまりあり
                         Exit Sub
                     End If
-                    印刷順3 = 100
+                    bph = 100
                     表紙印刷順 = 100
-                    印刷順4_2 = 100
+                    bpk = 100
                     印刷順4_1 = 100
-                    印刷階順 = 100
-                    縮尺 = 100
+                    bpn = 100
+                    brj = 100
                     YukaKukakuHoko = 100
-                    頁数 = 1
+                    btg = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
-                    KENKOKU_HAJI_FLG = 0
+                    bqg = 0
                     Exit Sub
                 End If
-                印刷階順 = 1
+                bpn = 1
                 印刷順4_1 = 1
                 表紙印刷順 = 表紙印刷順 + 1
                 e.HasMorePages = True  'ページあまりあり
                 Exit Sub
             End If
-            印刷階順 = 印刷階順 + 1
+            bpn = bpn + 1
             e.HasMorePages = True  'ページあまりあり
             Exit Sub
 
@@ -3043,30 +3027,30 @@ N値計算印刷:
             End If
             補足説明見出し描画(e.Graphics)
             書式設定4()
-            If SS(7) = 0 Then
-                SS(7) = 頁数 - 1
+            If bth(7) = 0 Then
+                bth(7) = btg - 1
             End If
             補足説明描画(e.Graphics)
 
             If Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
-                印刷順3 = 100
+                bph = 100
                 表紙印刷順 = 100
-                印刷順4_2 = 100
+                bpk = 100
                 印刷順4_1 = 100
-                印刷階順 = 100
-                縮尺 = 100
+                bpn = 100
+                brj = 100
                 YukaKukakuHoko = 100
-                頁数 = 1
+                btg = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
-                KENKOKU_HAJI_FLG = 0
+                bqg = 0
                 Exit Sub
             End If
             If Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                 目次ページカウント = 0
                 For k = 1 To 30
-                    If (Val(SS(k)) > 0) And (目次ページカウント < Val(SS(k))) Then
-                        目次ページカウント = Val(SS(k))
+                    If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
+                        目次ページカウント = Val(bth(k))
                     End If
                 Next
                 If Check性能床倍率.Checked = True Then
@@ -3078,17 +3062,17 @@ N値計算印刷:
                     e.HasMorePages = True  'ページあまりあり
                     Exit Sub
                 End If
-                印刷順3 = 100
+                bph = 100
                 表紙印刷順 = 100
-                印刷順4_2 = 100
+                bpk = 100
                 印刷順4_1 = 100
-                印刷階順 = 100
-                縮尺 = 100
+                bpn = 100
+                brj = 100
                 YukaKukakuHoko = 100
-                頁数 = 1
+                btg = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
-                KENKOKU_HAJI_FLG = 0
+                bqg = 0
                 Exit Sub
             End If
             表紙印刷順 = 表紙印刷順 + 1
@@ -3103,16 +3087,16 @@ N値計算印刷:
 
             Call 水平構面見出し描画(e.Graphics)
             Call 書式設定2()
-            If SS(10) = 0 Then
-                SS(10) = 頁数 - 1
+            If bth(10) = 0 Then
+                bth(10) = btg - 1
             End If
-            ' Draws one floor per pass. With 改ページ_縮尺 = 1, the next floor is drawn on the same
-            ' page at 縮尺 2. Example: Kaidate = 1 then puts both floors on one page; without
+            ' Draws one floor per pass. With brk = 1, the next floor is drawn on the same
+            ' page at brj 2. Example: Kaidate = 1 then puts both floors on one page; without
             ' the flag, each floor takes a page.
             Do
                 Call 水平構面平面描画(e.Graphics)
                 区画描画Chk = True
-                平面描画Chk = True
+                bta = True
                 Call 図要素描画03(e.Graphics)
                 Call 水平構面要素描画1(e.Graphics)
                 Call 水平構面要素描画2(e.Graphics)
@@ -3122,30 +3106,30 @@ N値計算印刷:
                 Call 図要素描画10(e.Graphics)
                 Call 図要素描画12(e.Graphics)
                 区画描画Chk = False
-                平面描画Chk = False
-                ' After the last floor, 印刷階順 and 縮尺 return to 1 for the next section.
-                If 印刷階順 = Kaidate + 1 Then
-                    印刷階順 = 1
-                    縮尺 = 1
+                bta = False
+                ' After the last floor, bpn and brj return to 1 for the next section.
+                If bpn = Kaidate + 1 Then
+                    bpn = 1
+                    brj = 1
                     If Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
-                        印刷順3 = 100
+                        bph = 100
                         表紙印刷順 = 100
-                        印刷順4_2 = 100
+                        bpk = 100
                         印刷順4_1 = 100
-                        印刷階順 = 100
-                        縮尺 = 100
+                        bpn = 100
+                        brj = 100
                         YukaKukakuHoko = 100
-                        頁数 = 1
+                        btg = 1
                         PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                         e.HasMorePages = False
-                        KENKOKU_HAJI_FLG = 0
+                        bqg = 0
                         Exit Sub
                     End If
                     If Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                         目次ページカウント = 0
                         For k = 1 To 30
-                            If (Val(SS(k)) > 0) And (目次ページカウント < Val(SS(k))) Then
-                                目次ページカウント = Val(SS(k))
+                            If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
+                                目次ページカウント = Val(bth(k))
                             End If
                         Next
                         If Check性能床倍率.Checked = True Then
@@ -3157,26 +3141,26 @@ N値計算印刷:
                             e.HasMorePages = True  'ページあまりあり
                             Exit Sub
                         End If
-                        印刷順3 = 100
+                        bph = 100
                         表紙印刷順 = 100
-                        印刷順4_2 = 100
+                        bpk = 100
                         印刷順4_1 = 100
-                        印刷階順 = 100
-                        縮尺 = 100
+                        bpn = 100
+                        brj = 100
                         YukaKukakuHoko = 100
-                        頁数 = 1
+                        btg = 1
                         PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                         e.HasMorePages = False
-                        KENKOKU_HAJI_FLG = 0
+                        bqg = 0
                         Exit Sub
                     End If
                     表紙印刷順 = 表紙印刷順 + 1
                     e.HasMorePages = True  'ページあまりあり
                     Exit Sub
                 End If
-                印刷階順 = 印刷階順 + 1
-                If 改ページ_縮尺 = 1 And 縮尺 = 1 Then
-                    縮尺 = 2
+                bpn = bpn + 1
+                If brk = 1 And brj = 1 Then
+                    brj = 2
                 Else
                     Exit Do
                 End If
@@ -3192,18 +3176,18 @@ N値計算印刷:
 
             Call 床区画見出し描画(e.Graphics)
             Call 書式設定13()
-            If SS(11) = 0 Then
-                SS(11) = 頁数 - 1
+            If bth(11) = 0 Then
+                bth(11) = btg - 1
             End If
-            ' Each floor is drawn for YukaKukakuHoko 1 and 2, and 縮尺 takes that value for the
-            ' shared drawing calls. With 改ページ_縮尺 = 1 both go on one page (Continue Do).
+            ' Each floor is drawn for YukaKukakuHoko 1 and 2, and brj takes that value for the
+            ' shared drawing calls. With brk = 1 both go on one page (Continue Do).
             ' Otherwise direction 1 ends the page and the next call draws direction 2.
             ' Example: starting at 1 with Kaidate = 1 and no flag gives four pages.
             Do
                 Call 床区画平面描画(e.Graphics)
                 区画描画Chk = True
-                平面描画Chk = True
-                縮尺 = YukaKukakuHoko
+                bta = True
+                brj = YukaKukakuHoko
                 Call 図要素描画03(e.Graphics)
                 Call 図要素描画04(e.Graphics)
                 Call 図要素描画01(e.Graphics)
@@ -3212,10 +3196,10 @@ N値計算印刷:
                 Call 床区画記号描画(e.Graphics)
                 Call 図要素描画12(e.Graphics)
                 区画描画Chk = False
-                平面描画Chk = False
+                bta = False
                 If YukaKukakuHoko = 1 Then
                     YukaKukakuHoko = 2
-                    If 改ページ_縮尺 = 1 Then
+                    If brk = 1 Then
                         Continue Do
                     End If
                     e.HasMorePages = True  'ページあまりあり
@@ -3225,29 +3209,29 @@ N値計算印刷:
             Loop
             ' Reset to 1 so that the next floor starts with direction 1.
             YukaKukakuHoko = 1
-            If 印刷階順 = Kaidate + 1 Then
-                印刷階順 = 1
-                縮尺 = 1
+            If bpn = Kaidate + 1 Then
+                bpn = 1
+                brj = 1
                 YukaKukakuHoko = 1
                 If Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
-                    印刷順3 = 100
+                    bph = 100
                     表紙印刷順 = 100
-                    印刷順4_2 = 100
+                    bpk = 100
                     印刷順4_1 = 100
-                    印刷階順 = 100
-                    縮尺 = 100
+                    bpn = 100
+                    brj = 100
                     YukaKukakuHoko = 100
-                    頁数 = 1
+                    btg = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
-                    KENKOKU_HAJI_FLG = 0
+                    bqg = 0
                     Exit Sub
                 End If
                 If Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                     目次ページカウント = 0
                     For k = 1 To 30
-                        If (Val(SS(k)) > 0) And (目次ページカウント < Val(SS(k))) Then
-                            目次ページカウント = Val(SS(k))
+                        If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
+                            目次ページカウント = Val(bth(k))
                         End If
                     Next
                     If Check性能床倍率.Checked = True Then
@@ -3259,24 +3243,24 @@ N値計算印刷:
                         e.HasMorePages = True  'ページあまりあり
                         Exit Sub
                     End If
-                    印刷順3 = 100
+                    bph = 100
                     表紙印刷順 = 100
-                    印刷順4_2 = 100
+                    bpk = 100
                     印刷順4_1 = 100
-                    印刷階順 = 100
-                    縮尺 = 100
+                    bpn = 100
+                    brj = 100
                     YukaKukakuHoko = 100
-                    頁数 = 1
+                    btg = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
-                    KENKOKU_HAJI_FLG = 0
+                    bqg = 0
                     Exit Sub
                 End If
                 表紙印刷順 = 表紙印刷順 + 1
                 e.HasMorePages = True  'ページあまりあり
                 Exit Sub
             End If
-            印刷階順 = 印刷階順 + 1
+            bpn = bpn + 1
             e.HasMorePages = True  'ページあまりあり
             Exit Sub
 
@@ -3288,29 +3272,29 @@ N値計算印刷:
 
             水平構面仕様見出し描画(e.Graphics)
             書式設定13()
-            If SS(14) = 0 Then
-                SS(14) = 頁数 - 1
+            If bth(14) = 0 Then
+                bth(14) = btg - 1
             End If
             水平構面仕様描画(e.Graphics)
             If Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
-                印刷順3 = 100
+                bph = 100
                 表紙印刷順 = 100
-                印刷順4_2 = 100
+                bpk = 100
                 印刷順4_1 = 100
-                印刷階順 = 100
-                縮尺 = 100
+                bpn = 100
+                brj = 100
                 YukaKukakuHoko = 100
-                頁数 = 1
+                btg = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
-                KENKOKU_HAJI_FLG = 0
+                bqg = 0
                 Exit Sub
             End If
             If Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                 目次ページカウント = 0
                 For k = 1 To 30
-                    If (Val(SS(k)) > 0) And (目次ページカウント < Val(SS(k))) Then
-                        目次ページカウント = Val(SS(k))
+                    If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
+                        目次ページカウント = Val(bth(k))
                     End If
                 Next
                 If Check性能床倍率.Checked = True Then
@@ -3322,17 +3306,17 @@ N値計算印刷:
                     e.HasMorePages = True  'ページあまりあり
                     Exit Sub
                 End If
-                印刷順3 = 100
+                bph = 100
                 表紙印刷順 = 100
-                印刷順4_2 = 100
+                bpk = 100
                 印刷順4_1 = 100
-                印刷階順 = 100
-                縮尺 = 100
+                bpn = 100
+                brj = 100
                 YukaKukakuHoko = 100
-                頁数 = 1
+                btg = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
-                KENKOKU_HAJI_FLG = 0
+                bqg = 0
                 Exit Sub
             End If
             表紙印刷順 = 表紙印刷順 + 1
@@ -3350,29 +3334,29 @@ N値計算印刷:
             If Kaidate = 0 Then
                 耐力壁線見出し描画1(e.Graphics)
                 書式設定12()
-                If SS(15) = 0 Then
-                    SS(15) = 頁数 - 1
+                If bth(15) = 0 Then
+                    bth(15) = btg - 1
                 End If
                 耐力壁線描画(e.Graphics)
                 If Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
-                    印刷順3 = 100
+                    bph = 100
                     表紙印刷順 = 100
-                    印刷順4_2 = 100
+                    bpk = 100
                     印刷順4_1 = 100
-                    印刷階順 = 100
-                    縮尺 = 100
+                    bpn = 100
+                    brj = 100
                     YukaKukakuHoko = 100
-                    頁数 = 1
+                    btg = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
-                    KENKOKU_HAJI_FLG = 0
+                    bqg = 0
                     Exit Sub
                 End If
                 If Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                     目次ページカウント = 0
                     For k = 1 To 30
-                        If (Val(SS(k)) > 0) And (目次ページカウント < Val(SS(k))) Then
-                            目次ページカウント = Val(SS(k))
+                        If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
+                            目次ページカウント = Val(bth(k))
                         End If
                     Next
                     If Check性能床倍率.Checked = True Then
@@ -3384,17 +3368,17 @@ N値計算印刷:
                         e.HasMorePages = True  'ページあまりあり
                         Exit Sub
                     End If
-                    印刷順3 = 100
+                    bph = 100
                     表紙印刷順 = 100
-                    印刷順4_2 = 100
+                    bpk = 100
                     印刷順4_1 = 100
-                    印刷階順 = 100
-                    縮尺 = 100
+                    bpn = 100
+                    brj = 100
                     YukaKukakuHoko = 100
-                    頁数 = 1
+                    btg = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
-                    KENKOKU_HAJI_FLG = 0
+                    bqg = 0
                     Exit Sub
                 End If
                 表紙印刷順 = 表紙印刷順 + 1
@@ -3403,33 +3387,33 @@ N値計算印刷:
             End If
             ' The one-page layout is used when the four KabeSenCount values summed, times 6,
             ' plus 78 is at most 270, which allows up to 32 lines. Example: 30 lines give 258
-            ' and fit. 39 lines give 312 and split into a list page (印刷順4_2 = 1) and a drawing
+            ' and fit. 39 lines give 312 and split into a list page (bpk = 1) and a drawing
             ' page.
             If (KabeSenCount2X + KabeSenCount2Y + KabeSenCount1X + KabeSenCount1Y) * 6 + 78 <= 270 Then
                 耐力壁線見出し描画2(e.Graphics)
                 書式設定12()
-                If SS(15) = 0 Then
-                    SS(15) = 頁数 - 1
+                If bth(15) = 0 Then
+                    bth(15) = btg - 1
                 End If
                 耐力壁線一覧描画(e.Graphics)
                 耐力壁線描画(e.Graphics)
                 If Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
-                    印刷順3 = 100
+                    bph = 100
                     表紙印刷順 = 100
-                    印刷順4_2 = 100
+                    bpk = 100
                     印刷順4_1 = 100
-                    印刷階順 = 100
-                    縮尺 = 100
+                    bpn = 100
+                    brj = 100
                     YukaKukakuHoko = 100
-                    頁数 = 1
+                    btg = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
-                    KENKOKU_HAJI_FLG = 0
+                    bqg = 0
                 ElseIf Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                     目次ページカウント = 0
                     For k = 1 To 30
-                        If (Val(SS(k)) > 0) And (目次ページカウント < Val(SS(k))) Then
-                            目次ページカウント = Val(SS(k))
+                        If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
+                            目次ページカウント = Val(bth(k))
                         End If
                     Next
                     If Check性能床倍率.Checked = True Then
@@ -3440,54 +3424,54 @@ N値計算印刷:
                         表紙印刷順 = 表紙印刷順 + 1
                         e.HasMorePages = True  'ページあまりあり
                     Else
-                        印刷順3 = 100
+                        bph = 100
                         表紙印刷順 = 100
-                        印刷順4_2 = 100
+                        bpk = 100
                         印刷順4_1 = 100
-                        印刷階順 = 100
-                        縮尺 = 100
+                        bpn = 100
+                        brj = 100
                         YukaKukakuHoko = 100
-                        頁数 = 1
+                        btg = 1
                         PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                         e.HasMorePages = False
-                        KENKOKU_HAJI_FLG = 0
+                        bqg = 0
                     End If
                 Else
                     表紙印刷順 = 表紙印刷順 + 1
                     e.HasMorePages = True  'ページあまりあり
                 End If
-            ElseIf 印刷順4_2 = 1 Then
+            ElseIf bpk = 1 Then
                 耐力壁線見出し描画3(e.Graphics)
                 書式設定11()
-                If SS(15) = 0 Then
-                    SS(15) = 頁数 - 1
+                If bth(15) = 0 Then
+                    bth(15) = btg - 1
                 End If
                 耐力壁線一覧描画(e.Graphics)
-                印刷順4_2 = 2
+                bpk = 2
                 ' This page holds only the list. The drawing follows on the next call, which
-                ' sees 印刷順4_2 = 2.
+                ' sees bpk = 2.
                 e.HasMorePages = True  'ページあまりあり
             Else
                 耐力壁線見出し描画4(e.Graphics)
                 書式設定11()
                 耐力壁線描画(e.Graphics)
                 If Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
-                    印刷順3 = 100
+                    bph = 100
                     表紙印刷順 = 100
-                    印刷順4_2 = 100
+                    bpk = 100
                     印刷順4_1 = 100
-                    印刷階順 = 100
-                    縮尺 = 100
+                    bpn = 100
+                    brj = 100
                     YukaKukakuHoko = 100
-                    頁数 = 1
+                    btg = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
-                    KENKOKU_HAJI_FLG = 0
+                    bqg = 0
                 ElseIf Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                     目次ページカウント = 0
                     For k = 1 To 30
-                        If (Val(SS(k)) > 0) And (目次ページカウント < Val(SS(k))) Then
-                            目次ページカウント = Val(SS(k))
+                        If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
+                            目次ページカウント = Val(bth(k))
                         End If
                     Next
                     If Check性能床倍率.Checked = True Then
@@ -3498,20 +3482,20 @@ N値計算印刷:
                         表紙印刷順 = 表紙印刷順 + 1
                         e.HasMorePages = True  'ページあまりあり
                     Else
-                        印刷順3 = 100
+                        bph = 100
                         表紙印刷順 = 100
-                        印刷順4_2 = 100
+                        bpk = 100
                         印刷順4_1 = 100
-                        印刷階順 = 100
-                        縮尺 = 100
+                        bpn = 100
+                        brj = 100
                         YukaKukakuHoko = 100
-                        頁数 = 1
+                        btg = 1
                         PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                         e.HasMorePages = False
-                        KENKOKU_HAJI_FLG = 0
+                        bqg = 0
                     End If
                 Else
-                    印刷順4_2 = 1
+                    bpk = 1
                     表紙印刷順 = 表紙印刷順 + 1
                     e.HasMorePages = True  'ページあまりあり
                 End If
@@ -3528,29 +3512,29 @@ N値計算印刷:
             If Kaidate = 0 Then
                 火打構面見出し描画1(e.Graphics)
                 書式設定4()
-                If SS(16) = 0 Then
-                    SS(16) = 頁数 - 1
+                If bth(16) = 0 Then
+                    bth(16) = btg - 1
                 End If
                 火打構面描画(e.Graphics)
                 If Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
-                    印刷順3 = 100
+                    bph = 100
                     表紙印刷順 = 100
-                    印刷順4_2 = 100
+                    bpk = 100
                     印刷順4_1 = 100
-                    印刷階順 = 100
-                    縮尺 = 100
+                    bpn = 100
+                    brj = 100
                     YukaKukakuHoko = 100
-                    頁数 = 1
+                    btg = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
-                    KENKOKU_HAJI_FLG = 0
+                    bqg = 0
                     Exit Sub
                 End If
                 If Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                     目次ページカウント = 0
                     For k = 1 To 30
-                        If (Val(SS(k)) > 0) And (目次ページカウント < Val(SS(k))) Then
-                            目次ページカウント = Val(SS(k))
+                        If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
+                            目次ページカウント = Val(bth(k))
                         End If
                     Next
                     If Check性能床倍率.Checked = True Then
@@ -3562,17 +3546,17 @@ N値計算印刷:
                         e.HasMorePages = True  'ページあまりあり
                         Exit Sub
                     End If
-                    印刷順3 = 100
+                    bph = 100
                     表紙印刷順 = 100
-                    印刷順4_2 = 100
+                    bpk = 100
                     印刷順4_1 = 100
-                    印刷階順 = 100
-                    縮尺 = 100
+                    bpn = 100
+                    brj = 100
                     YukaKukakuHoko = 100
-                    頁数 = 1
+                    btg = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
-                    KENKOKU_HAJI_FLG = 0
+                    bqg = 0
                     Exit Sub
                 End If
                 表紙印刷順 = 表紙印刷順 + 1
@@ -3585,27 +3569,27 @@ N値計算印刷:
             If HiutiUMU(2) = 0 Then
                 火打構面見出し描画2(e.Graphics)
                 書式設定6()
-                If SS(16) = 0 Then
-                    SS(16) = 頁数 - 1
+                If bth(16) = 0 Then
+                    bth(16) = btg - 1
                 End If
                 火打構面描画(e.Graphics)
                 If Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
-                    印刷順3 = 100
+                    bph = 100
                     表紙印刷順 = 100
-                    印刷順4_2 = 100
+                    bpk = 100
                     印刷順4_1 = 100
-                    印刷階順 = 100
-                    縮尺 = 100
+                    bpn = 100
+                    brj = 100
                     YukaKukakuHoko = 100
-                    頁数 = 1
+                    btg = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
-                    KENKOKU_HAJI_FLG = 0
+                    bqg = 0
                 ElseIf Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                     目次ページカウント = 0
                     For k = 1 To 30
-                        If (Val(SS(k)) > 0) And (目次ページカウント < Val(SS(k))) Then
-                            目次ページカウント = Val(SS(k))
+                        If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
+                            目次ページカウント = Val(bth(k))
                         End If
                     Next
                     If Check性能床倍率.Checked = True Then
@@ -3616,17 +3600,17 @@ N値計算印刷:
                         表紙印刷順 = 表紙印刷順 + 1
                         e.HasMorePages = True  'ページあまりあり
                     Else
-                        印刷順3 = 100
+                        bph = 100
                         表紙印刷順 = 100
-                        印刷順4_2 = 100
+                        bpk = 100
                         印刷順4_1 = 100
-                        印刷階順 = 100
-                        縮尺 = 100
+                        bpn = 100
+                        brj = 100
                         YukaKukakuHoko = 100
-                        頁数 = 1
+                        btg = 1
                         PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                         e.HasMorePages = False
-                        KENKOKU_HAJI_FLG = 0
+                        bqg = 0
                     End If
                 Else
                     表紙印刷順 = 表紙印刷順 + 1
@@ -3635,32 +3619,32 @@ N値計算印刷:
             Else
                 火打構面見出し描画3(e.Graphics)
                 書式設定2()
-                If SS(16) = 0 Then
-                    SS(16) = 頁数 - 1
+                If bth(16) = 0 Then
+                    bth(16) = btg - 1
                 End If
                 火打構面2階描画(e.Graphics)
                 If HiutiUMU(1) = 1 Then
                     火打構面描画(e.Graphics)
                 End If
                 If Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
-                    ' SS(17) is set to 頁数 only on this finishing branch.
-                    SS(17) = 頁数
-                    印刷順3 = 100
+                    ' bth(17) is set to btg only on this finishing branch.
+                    bth(17) = btg
+                    bph = 100
                     表紙印刷順 = 100
-                    印刷順4_2 = 100
+                    bpk = 100
                     印刷順4_1 = 100
-                    印刷階順 = 100
-                    縮尺 = 100
+                    bpn = 100
+                    brj = 100
                     YukaKukakuHoko = 100
-                    頁数 = 1
+                    btg = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
-                    KENKOKU_HAJI_FLG = 0
+                    bqg = 0
                 ElseIf Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                     目次ページカウント = 0
                     For k = 1 To 30
-                        If (Val(SS(k)) > 0) And (目次ページカウント < Val(SS(k))) Then
-                            目次ページカウント = Val(SS(k))
+                        If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
+                            目次ページカウント = Val(bth(k))
                         End If
                     Next
                     If Check性能床倍率.Checked = True Then
@@ -3671,17 +3655,17 @@ N値計算印刷:
                         表紙印刷順 = 表紙印刷順 + 1
                         e.HasMorePages = True  'ページあまりあり
                     Else
-                        印刷順3 = 100
+                        bph = 100
                         表紙印刷順 = 100
-                        印刷順4_2 = 100
+                        bpk = 100
                         印刷順4_1 = 100
-                        印刷階順 = 100
-                        縮尺 = 100
+                        bpn = 100
+                        brj = 100
                         YukaKukakuHoko = 100
-                        頁数 = 1
+                        btg = 1
                         PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                         e.HasMorePages = False
-                        KENKOKU_HAJI_FLG = 0
+                        bqg = 0
                     End If
                 Else
                     表紙印刷順 = 表紙印刷順 + 1
@@ -3700,29 +3684,29 @@ N値計算印刷:
             書式設定10()
             胴差通し柱見出し描画(e.Graphics)
             書式設定13()
-            ' Reached with SS(18) already set when coming through Case 18.
-            If SS(18) = 0 Then
-                SS(18) = 頁数 - 1
+            ' Reached with bth(18) already set when coming through Case 18.
+            If bth(18) = 0 Then
+                bth(18) = btg - 1
             End If
             胴差通し柱描画(e.Graphics)
             If Check目次印刷.Checked = False Then
-                印刷順3 = 100
+                bph = 100
                 表紙印刷順 = 100
-                印刷順4_2 = 100
+                bpk = 100
                 印刷順4_1 = 100
-                印刷階順 = 100
-                縮尺 = 100
+                bpn = 100
+                brj = 100
                 YukaKukakuHoko = 100
-                頁数 = 1
+                btg = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
-                KENKOKU_HAJI_FLG = 0
+                bqg = 0
                 Exit Sub
             End If
             目次ページカウント = 0
             For k = 1 To 30
-                If (Val(SS(k)) > 0) And (目次ページカウント < Val(SS(k))) Then
-                    目次ページカウント = Val(SS(k))
+                If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
+                    目次ページカウント = Val(bth(k))
                 End If
             Next
             If Check性能床倍率.Checked = True Then
@@ -3734,17 +3718,17 @@ N値計算印刷:
                 表紙印刷順 = 表紙印刷順 + 1
                 e.HasMorePages = True  'ページあまりあり
             Else
-                印刷順3 = 100
+                bph = 100
                 表紙印刷順 = 100
-                印刷順4_2 = 100
+                bpk = 100
                 印刷順4_1 = 100
-                印刷階順 = 100
-                縮尺 = 100
+                bpn = 100
+                brj = 100
                 YukaKukakuHoko = 100
-                頁数 = 1
+                btg = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
-                KENKOKU_HAJI_FLG = 0
+                bqg = 0
             End If
             Exit Sub
 
@@ -3757,17 +3741,17 @@ N値計算印刷:
             ' The last page of the job. The counters are parked and the preview is switched,
             ' as in every finishing branch.
             Call 目次最終描画(e.Graphics)
-            印刷順3 = 100
+            bph = 100
             表紙印刷順 = 100
-            印刷順4_2 = 100
+            bpk = 100
             印刷順4_1 = 100
-            印刷階順 = 100
-            縮尺 = 100
+            bpn = 100
+            brj = 100
             YukaKukakuHoko = 100
-            頁数 = 1
+            btg = 1
             PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
             e.HasMorePages = False
-            KENKOKU_HAJI_FLG = 0
+            bqg = 0
 
             ' MessageBox.Show is modal, so this call does not return until the box is
             ' dismissed.
@@ -3788,13 +3772,13 @@ N値計算印刷:
         図要素描画21(e.Graphics)
         図要素描画10(e.Graphics)
         図要素描画12(e.Graphics)
-        ' The 直下率 pages end after floor Kaidate + 1. 印刷階順 is left at that value rather than
+        ' The 直下率 pages end after floor Kaidate + 1. bpn is left at that value rather than
         ' reset.
-        If 印刷階順 = Kaidate + 1 Then
+        If bpn = Kaidate + 1 Then
             e.HasMorePages = False
             Exit Sub
         End If
-        印刷階順 = 印刷階順 + 1
+        bpn = bpn + 1
         e.HasMorePages = True  'ページあまりあり
         Exit Sub
 

@@ -345,8 +345,7 @@ Partial Public Class insatu
             Radio全頁印刷無.BackColor = Color.FromArgb(&HC0, &HFF, &HFF)
         End If
 
-        ' Whichever choice was made, btt is set to 1 and bth(0) to bth(30) are zeroed. bth must
-        ' already hold at least 31 elements.
+        ' Whichever choice was made, btt is set to 1 and bth(0) to bth(30) are zeroed.
         btt = 1
         For i = 0 To 30
             bth(i) = 0

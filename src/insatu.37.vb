@@ -1,7 +1,7 @@
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 
-    Private bth As Object()
+    Private bth(30) As Object
 
     ''' <summary>
     ''' Draws one page's header, watermark and page number. It also overwrites the shared margins
