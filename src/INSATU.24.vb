@@ -10,7 +10,7 @@ Partial Public Class insatu
     ''' Draws the page title and the wall-ratio table. All coordinates are in millimetres, offset
     ''' from mh.PLeft and mh.PTop.
     ''' </summary>
-    Private Sub 直下率見出し描画(ByVal gr As Graphics) '矩計図
+    Private Sub 図要素描画14(ByVal gr As Graphics) '矩計図
         Dim DBpen As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim DBbrush As New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim fontsize As Single = 9

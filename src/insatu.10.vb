@@ -9,7 +9,7 @@ Partial Public Class insatu
     Private buh As String  '追加 12/19
 
 
-    Private Sub C(ByVal aa As System.Drawing.Graphics)
+    Private Sub 設計概要描画(ByVal aa As System.Drawing.Graphics)
         Dim ab As System.Drawing.Font
         Dim ac As Single, ad As System.Drawing.SolidBrush
         Dim ae As New Pen(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))

@@ -7,7 +7,7 @@ Partial Public Class insatu
     ''' the running vertical cursor bqx and leaving bqx below the bottom rule. bqy, bqz and bra
     ''' record rule positions so the frame lines can be drawn once all rows are known.
     ''' </summary>
-    Private Sub KabeRyo_HyoSyuturyoku(ByVal Gs As Graphics)
+    Private Sub 壁量計算X描画(ByVal Gs As Graphics)
 
         Dim My_Font As System.Drawing.Font
         Dim i, amari As Integer

@@ -5,7 +5,7 @@ Imports Microsoft.VisualBasic.PowerPacks
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 
-    Private Sub Print_Syoring(ByVal Grap As Graphics)
+    Private Sub 計算書見出し描画(ByVal Grap As Graphics)
 
         Dim font As Font
         Dim f_size As Single

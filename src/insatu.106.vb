@@ -275,28 +275,28 @@ Partial Public Class insatu
     ''' example, seven 1-byte characters followed by a 2-byte one reach 9 bytes, so only the first 7
     ''' are kept. Empty text, or text of 8 bytes or fewer, is left unchanged.
     ''' </summary>
-    Private Sub DrawStringBakの画面互換性印刷()
+    Private Sub tbr()
 
         Dim On1 As String
 
         On1 = ""
-        If 印刷データ計 = "" Then Exit Sub
+        If pstr = "" Then Exit Sub
         Dim 印刷層 As Object = 8
         Dim i As Object
         Dim バイト数 As Object
-        If System.Text.Encoding.Default.GetByteCount(印刷データ計) > 印刷層 Then
+        If System.Text.Encoding.Default.GetByteCount(pstr) > 印刷層 Then
             バイト数 = 0
-            For i = 1 To Len(印刷データ計)
-                バイト数 = バイト数 + System.Text.Encoding.Default.GetByteCount(Mid(印刷データ計, i, 1))
+            For i = 1 To Len(pstr)
+                バイト数 = バイト数 + System.Text.Encoding.Default.GetByteCount(Mid(pstr, i, 1))
                 If バイト数 = 印刷層 Then
-                    On1 = Strings.Left(印刷データ計, i)
+                    On1 = Strings.Left(pstr, i)
                     Exit For
                 ElseIf バイト数 > 印刷層 Then
-                    On1 = Strings.Left(印刷データ計, i - 1)
+                    On1 = Strings.Left(pstr, i - 1)
                     Exit For
                 End If
             Next
-            印刷データ計 = On1
+            pstr = On1
         End If
 
     End Sub

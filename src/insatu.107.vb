@@ -876,7 +876,7 @@ Print_Page2_1:
             ' this path, sub-page 3 is not chosen next; the following page is 4, 5 or a later
             ' section.
             If KabeSiyoCount <= 10 And k <= 10 And (KabeSiyoCount + k) <= 20 Then
-                Call 耐力壁仕様一覧描画(e.Graphics)
+                Call 設計概要描画(e.Graphics)
                 Call 書式設定13()
                 Call 耐力壁仕様表描画(e.Graphics)
                 Call 書式設定7()
@@ -988,7 +988,7 @@ Print_Page2_1:
 
             ' Layout used when the lists do not fit. 耐力壁仕様続き描画 draws a continuation, after
             ' which sub-page 3 follows if 特殊壁仕様一覧 is ticked.
-            Call 耐力壁仕様一覧描画(e.Graphics)
+            Call 設計概要描画(e.Graphics)
             Call 書式設定12()
             Call 耐力壁仕様続き描画(e.Graphics)
             Call 書式設定8()
@@ -1102,10 +1102,10 @@ Print_Page3_1:
                 ツールバー.Items.Item(ml.obc()).Enabled = False
             End If
 
-            設計概要見出し描画(e.Graphics)
+            設計概要描画(e.Graphics)
             書式設定11()
             特殊壁仕様描画(e.Graphics)
-            書式設定5()
+            書式設定7()
             If Check準耐力壁等仕様.Checked = True Then
                 印刷順4_1 = 4
                 e.HasMorePages = True  'ページあまりあり
@@ -1217,10 +1217,10 @@ Print_Page4_1:
                 ツールバー.Items.Item(ml.obc()).Enabled = False
             End If
 
-            設計概要見出し描画(e.Graphics)
+            設計概要描画(e.Graphics)
             書式設定4()
             準耐力壁等描画(e.Graphics)
-            書式設定5()
+            書式設定7()
             If Check地震時壁量係数.Checked Then
                 印刷順4_1 = 5
                 e.HasMorePages = True  'ページあまりあり
@@ -1326,7 +1326,7 @@ Print_Page5_1:
             If ツールバー IsNot Nothing Then
                 ツールバー.Items.Item(ml.obc()).Enabled = False
             End If
-            設計概要見出し描画(e.Graphics)
+            設計概要描画(e.Graphics)
             書式設定6()
             If KeisanHoho = 11 And 建物重量選択Chk = True Then
                 地震時壁量係数描画1(e.Graphics)
@@ -1343,7 +1343,7 @@ Print_Page5_1:
                     Exit Sub
                 End If
             End If
-            書式設定5()
+            書式設定7()
             ' In A3 mode the summary always ends here. It goes to section 3 when 14床面積 is
             ' ticked, and otherwise either finishes or moves to the next section.
             If Check平面図Ａ３.Checked = True Then
@@ -1556,7 +1556,7 @@ Print_Page5_1:
             End If
 
             bph = 2
-            平面図2見出し描画(e.Graphics)
+            平面図見出し描画(e.Graphics)
             書式設定1()
             bta = True
             書式設定13()
@@ -1938,7 +1938,7 @@ Print_Page5_1:
                 End If
                 立面図描画1(e.Graphics)
             Else
-                立面図見出し描画2(e.Graphics)
+                立面図見出し描画1(e.Graphics)
                 書式設定6()
                 If bth(2) = 0 Then
                     bth(2) = btg - 1
@@ -1999,7 +1999,7 @@ Print_Page5_1:
                 ツールバー.Items.Item(ml.obc()).Enabled = False
             End If
 
-            書式設定3()
+            書式設定1()
             壁量計算見出し描画(e.Graphics)
             書式設定2()
             ' A section's page number goes into bth only on its first page, while the slot is
@@ -2026,9 +2026,9 @@ Print_Page5_1:
                 ツールバー.Items.Item(ml.obc()).Enabled = False
             End If
 
-            Call 書式設定14()
-            Call 壁量計算Y見出し描画(e.Graphics)
-            Call 書式設定5()
+            Call 書式設定8()
+            Call 壁量計算見出し描画(e.Graphics)
+            Call 書式設定7()
             Call 書式設定13()
             Call 壁量計算Y描画(e.Graphics)
             Call 書式設定7()
@@ -2067,8 +2067,8 @@ Print_Page5_1:
                 ツールバー.Items.Item(ml.obc()).Enabled = False
             End If
 
-            書式設定5()
-            壁量計算表見出し描画(e.Graphics)
+            書式設定7()
+            壁量計算見出し描画(e.Graphics)
             書式設定12()
             バランス描画(e.Graphics)
             ' Sub-page 4 follows the balance page when 壁率比 is ticked, otherwise sub-page 5.
@@ -2086,7 +2086,7 @@ Print_Page5_1:
                 ツールバー.Items.Item(ml.obc()).Enabled = False
             End If
 
-            壁量計算表見出し描画(e.Graphics)
+            壁量計算見出し描画(e.Graphics)
             納まり詳細描画1(e.Graphics)
             納まり詳細描画2(e.Graphics)
             ' The last floor of the detail pages moves on to sub-page 5, the last sub-page of
@@ -2107,7 +2107,7 @@ Print_Page5_1:
                 ツールバー.Items.Item(ml.obc()).Enabled = False
             End If
 
-            壁量計算表見出し描画(e.Graphics)
+            壁量計算見出し描画(e.Graphics)
             納まり詳細描画1(e.Graphics)
             bpk = 2
             ' 詳細1 leaves bpn alone and sets bpk = 2. The next call re-evaluates boz for
@@ -2120,7 +2120,7 @@ Print_Page5_1:
                 ツールバー.Items.Item(ml.obc()).Enabled = False
             End If
 
-            壁量計算表見出し描画(e.Graphics)
+            壁量計算見出し描画(e.Graphics)
             納まり詳細描画2(e.Graphics)
             If bpn = Kaidate + 1 Then
                 bpn = 1
@@ -2138,7 +2138,7 @@ Print_Page5_1:
                 ツールバー.Items.Item(ml.obc()).Enabled = False
             End If
 
-            壁量計算表見出し描画(e.Graphics)
+            壁量計算見出し描画(e.Graphics)
             書式設定11()
             If bth(21) = 0 Then
                 bth(21) = btg - 1
@@ -2553,7 +2553,7 @@ Print_Page5_1:
                 ツールバー.Items.Item(ml.obc()).Enabled = False
             End If
 
-            軸組図Y見出し描画(e.Graphics)
+            軸組図X見出し描画(e.Graphics)
             書式設定6()
             If bth(5) = 0 Then
                 bth(5) = btg - 1
@@ -2729,7 +2729,7 @@ Print_Page5_1:
                 e.HasMorePages = True  'ページあまりあり
                 Exit Sub
             End If
-            軸組図斜め見出し描画2(e.Graphics)
+            軸組図斜め見出し描画1(e.Graphics)
             書式設定13()
             ' JikuHyoji = 3 is set before the shared frame routines and tested again below.
             Do
@@ -2743,8 +2743,8 @@ Print_Page5_1:
                 If NanameSinData(NTori, 0) = 4 Then
                     斜め軸X描画(e.Graphics)
                 End If
-                書式設定9()
-                斜め軸組部材描画(e.Graphics)
+                書式設定8()
+                軸組図部材描画(e.Graphics)
                 施工範囲決定()
 
                 '施工範囲1-50
@@ -3390,7 +3390,7 @@ N値計算印刷:
             ' and fit. 39 lines give 312 and split into a list page (bpk = 1) and a drawing
             ' page.
             If (KabeSenCount2X + KabeSenCount2Y + KabeSenCount1X + KabeSenCount1Y) * 6 + 78 <= 270 Then
-                耐力壁線見出し描画2(e.Graphics)
+                耐力壁線見出し描画1(e.Graphics)
                 書式設定12()
                 If bth(15) = 0 Then
                     bth(15) = btg - 1
@@ -3441,7 +3441,7 @@ N値計算印刷:
                     e.HasMorePages = True  'ページあまりあり
                 End If
             ElseIf bpk = 1 Then
-                耐力壁線見出し描画3(e.Graphics)
+                耐力壁線見出し描画1(e.Graphics)
                 書式設定11()
                 If bth(15) = 0 Then
                     bth(15) = btg - 1
@@ -3452,7 +3452,7 @@ N値計算印刷:
                 ' sees bpk = 2.
                 e.HasMorePages = True  'ページあまりあり
             Else
-                耐力壁線見出し描画4(e.Graphics)
+                耐力壁線見出し描画1(e.Graphics)
                 書式設定11()
                 耐力壁線描画(e.Graphics)
                 If Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
@@ -3508,7 +3508,7 @@ N値計算印刷:
                 ツールバー.Items.Item(ml.obc()).Enabled = False
             End If
 
-            書式設定3()
+            書式設定1()
             If Kaidate = 0 Then
                 火打構面見出し描画1(e.Graphics)
                 書式設定4()
@@ -3567,7 +3567,7 @@ N値計算印刷:
             ' second-floor drawing comes first, and the first floor is added only when
             ' HiutiUMU(1) = 1.
             If HiutiUMU(2) = 0 Then
-                火打構面見出し描画2(e.Graphics)
+                火打構面見出し描画1(e.Graphics)
                 書式設定6()
                 If bth(16) = 0 Then
                     bth(16) = btg - 1
@@ -3617,7 +3617,7 @@ N値計算印刷:
                     e.HasMorePages = True  'ページあまりあり
                 End If
             Else
-                火打構面見出し描画3(e.Graphics)
+                火打構面見出し描画1(e.Graphics)
                 書式設定2()
                 If bth(16) = 0 Then
                     bth(16) = btg - 1
@@ -3680,8 +3680,8 @@ N値計算印刷:
                 ツールバー.Items.Item(ml.obc()).Enabled = False
             End If
 
-            書式設定14()
-            書式設定10()
+            書式設定8()
+            書式設定1()
             胴差通し柱見出し描画(e.Graphics)
             書式設定13()
             ' Reached with bth(18) already set when coming through Case 18.

@@ -16,12 +16,12 @@ Partial Public Class insatu
         If Not (printPrevCtl Is Nothing) Then
             printPrevCtl.Items(ml.obc()).Enabled = False
         End If
-        WZPGPG()
+        書式設定7()
         On Error GoTo ERR0
         ' With Kaidate = 0 only one page is drawn before the preview moves on to PrintDocument4.
         If Kaidate = 0 Then
             Call pICON(e.Graphics)
-            Call WZPGPGP()
+            Call 書式設定6()
             Call pKAKU4(e.Graphics)
             Call pKAKU3(e.Graphics)
             ' Parking the page counters at 100 keeps them clear of the values the handlers test (1
@@ -40,19 +40,19 @@ Partial Public Class insatu
             e.HasMorePages = False
             bqg = 0
         Else
-            WZPGPG()
+            書式設定7()
             ' bpl = 1 draws the pKAKU1 page and moves bpl to 2, so the next page takes the Else
             ' branch and ends the set.
             If bpl = 1 Then
                 Call pICON(e.Graphics)
-                Call WZPGP()
+                Call 書式設定2()
                 Call pKAKU1(e.Graphics)
                 Call pKAKU3(e.Graphics)
                 bpl = bpl + 1
                 e.HasMorePages = True
             Else
                 Call pICON(e.Graphics)
-                Call WZPGPP()
+                Call 書式設定4()
                 Call pKAKU4(e.Graphics)
                 Call pKAKU3(e.Graphics)
                 bph = 100 '新ページに対応するため擬似ページphの数値変更をする。(前処理)
@@ -146,20 +146,20 @@ NOZU:
             printPrevCtl.Items(ml.obc()).Enabled = False
         End If
         Call pICON2(e.Graphics)
-        Call WZPGP()
-        Call pKAKU5(e.Graphics)
-        Call pKAKU2(e.Graphics)
-        Call pKAKU6(e.Graphics)
-        Call pKAKU7(e.Graphics)
-        Call pKAKU8(e.Graphics)
-        Call pKAKU9(e.Graphics)
-        Call pKAKU10(e.Graphics)
-        Call pKAKU50(e.Graphics)
+        Call 書式設定2()
+        Call 図要素描画13(e.Graphics)
+        Call 図要素描画03(e.Graphics)
+        Call 図要素描画04(e.Graphics)
+        Call 図要素描画01(e.Graphics)
+        Call 図要素描画02(e.Graphics)
+        Call 図要素描画05(e.Graphics)
+        Call 図要素描画06(e.Graphics)
+        Call 図要素描画07(e.Graphics)
         Call pKAKU51(e.Graphics)
         Call pKAKU11(e.Graphics)
         Call pKAKU15(e.Graphics)
         Call pKAKU12(e.Graphics)
-        Call pKAKU16(e.Graphics)
+        Call 図要素描画12(e.Graphics)
         ' bpn counts floors. With Kaidate = 2, the page drawn at bpn = 3 ends the set, and bpn
         ' goes back to 1 for the next set.
         If bpn = Kaidate + 1 Then
@@ -196,19 +196,19 @@ NOZU:
         bph = 2
         '階ページ
         Call pICON2(e.Graphics)
-        Call WZPGPP()
+        Call 書式設定4()
         'pKAKUをセット
         bta = True
-        Call pKAKU17(e.Graphics)
-        Call pKAKU2(e.Graphics)
-        Call pKAKU6(e.Graphics)
-        Call pKAKU7(e.Graphics)
-        Call pKAKU8(e.Graphics)
-        Call pKAKU9(e.Graphics)
-        Call pKAKU10(e.Graphics)
+        Call 平面図2枠描画(e.Graphics)
+        Call 図要素描画03(e.Graphics)
+        Call 図要素描画04(e.Graphics)
+        Call 図要素描画01(e.Graphics)
+        Call 図要素描画02(e.Graphics)
+        Call 図要素描画05(e.Graphics)
+        Call 図要素描画06(e.Graphics)
         Call pKAKU11(e.Graphics)
         Call pKAKU15(e.Graphics)
-        Call pKAKU16(e.Graphics)
+        Call 図要素描画12(e.Graphics)
 
         bta = False
         ' After the last floor the sets chain in order: 面積壁長ライン図 (bpl 3), then 柱負担面積図 (bpl 4),
@@ -252,19 +252,19 @@ NOZU:
         If Not (printPrevCtl Is Nothing) Then
             printPrevCtl.Items(ml.obc()).Enabled = False
         End If
-        Call WZPGPK()
+        Call 書式設定8()
         Call pICON2(e.Graphics)
-        Call WZPGPGP()
-        Call pKAKU19(e.Graphics)
-        Call pKAKU2(e.Graphics)
-        Call pKAKU6(e.Graphics)
+        Call 書式設定6()
+        Call 金物平面図枠描画(e.Graphics)
+        Call 図要素描画03(e.Graphics)
+        Call 図要素描画04(e.Graphics)
         Call pKAKU18(e.Graphics)
-        Call pKAKU8(e.Graphics)
-        Call pKAKU20(e.Graphics)
+        Call 図要素描画02(e.Graphics)
+        Call 金物記号描画(e.Graphics)
         Call pKAKU11(e.Graphics)
         Call pKAKU15(e.Graphics)
         Call pKAKU12(e.Graphics)
-        Call pKAKU16(e.Graphics)
+        Call 図要素描画12(e.Graphics)
         If bpn = Kaidate + 1 Then
             bph = 100 : bpk = 1 : bpl = 100 : bpn = 100 : brj = 100 : YukaKukakuHoko = 100 : bpj = 100 : btg = 1
             PrintPreviewDialog1.Document = PrintDocument4 : e.HasMorePages = False : bqg = 0 : Exit Sub
@@ -277,14 +277,14 @@ NOZU:
             printPrevCtl.Items(ml.obc()).Enabled = False
         End If
         Call p計算書1(e.Graphics)
-        Call WZPGP()
-        Call pKAKU21(e.Graphics)
-        Call pKAKU2(e.Graphics)
-        Call pKAKU7(e.Graphics)
-        Call pKAKU8(e.Graphics)
+        Call 書式設定2()
+        Call 図要素描画14(e.Graphics)
+        Call 図要素描画03(e.Graphics)
+        Call 図要素描画01(e.Graphics)
+        Call 図要素描画02(e.Graphics)
         '壁率計算書図面
-        Call pZHEG(e.Graphics)
-        Call pKAKU16(e.Graphics)
+        Call 図要素描画21(e.Graphics)
+        Call 図要素描画12(e.Graphics)
         ' This set ends without resetting the counters or switching the preview document.
         If bpn = Kaidate + 1 Then
             e.HasMorePages = False

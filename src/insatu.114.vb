@@ -8,7 +8,7 @@ Partial Public Class insatu
 ''' lines, the grey watermark and the page number. All positions below depend on PLeft and PTop
 ''' being set first.
 ''' </summary>
-Private Sub bvw(ByVal g As Graphics)
+Private Sub 直下率見出し描画(ByVal g As Graphics)
         Dim fnt As System.Drawing.Font
         Dim fontSize As Single
         Dim brush As Drawing.SolidBrush
@@ -219,7 +219,7 @@ Private Sub bvw(ByVal g As Graphics)
         End If
     End Sub
 
-Private Sub tbv()
+Private Sub 書式設定2()
         ' Only returns when btw contains nsq, clearing btw. Any other value closes the form and
         ' ends the application.
         If InStr(btw, ma.ml.nsq) > 0 Then
@@ -257,7 +257,7 @@ Private Sub bwn(ByVal sender As Object, ByVal e As System.EventArgs) Handles Che
 ''' No PageUnit is set here, so the x=105 and PTop+90 position matches bvw's layout only when g
 ''' already uses millimetres.
 ''' </summary>
-Private Sub bvx(ByVal g As Graphics)
+Private Sub pKAKU3(ByVal g As Graphics)
         Dim fnt As System.Drawing.Font
         Dim fontSize As Single
         Dim brush As Drawing.SolidBrush

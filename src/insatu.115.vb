@@ -9,7 +9,7 @@ Partial Public Class insatu
     ''' state between calls, and the brush colour is chosen once per call from the colour printing
     ''' checkbox.
     ''' </summary>
-    Private Sub bvy(ByVal g As System.Drawing.Graphics)
+    Private Sub 水平構面要素描画1(ByVal g As System.Drawing.Graphics)
 
         Dim lineIndex, groupIndex, pointCount, axis As Integer
         Dim polygon() As Point

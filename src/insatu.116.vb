@@ -5,7 +5,7 @@ Imports System.Math
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 
-    Private Sub 寸法値表示(ByVal G As Graphics)
+    Private Sub 図要素描画05(ByVal G As Graphics)
         '２５　寸法値表示
         Dim p As New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
         Dim cnt As Integer

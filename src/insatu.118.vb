@@ -3,7 +3,7 @@ Imports Microsoft.VisualBasic.CompilerServices
 Partial Public Class insatu
     Inherits Form
 
-    Private Sub bwb(aa As System.Drawing.Graphics)
+    Private Sub 壁率比平面描画(aa As System.Drawing.Graphics)
         Dim sp As New System.Drawing.StringFormat
 
         Dim GRAPHPEN As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))

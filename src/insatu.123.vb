@@ -89,7 +89,7 @@ Partial Public Class insatu
 
     End Sub
 
-    Private Sub tbt()
+    Private Sub 書式設定4()
 
         ' btw is cleared after a match, so the next call passes only if btw is set again before
         ' it.

@@ -6,7 +6,7 @@ Partial Public Class insatu
     ''' and type-500 areas of floor bpn. Names are in grey at a fixed size of 800. All text is drawn
     ''' in an upside-down coordinate space so that it reads upright.
     ''' </summary>
-    Private Sub bwk(ByVal aa As System.Drawing.Graphics)
+    Private Sub 図要素描画06(ByVal aa As System.Drawing.Graphics)
         Dim L, i As Integer  '作画用補助変数
         Dim Mukix(4) As Object
         Dim Mukiy(4) As Object

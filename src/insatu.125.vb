@@ -8,7 +8,7 @@ Partial Public Class insatu
     Dim yusen1 As String
     Dim tmppath As String
 
-    Private Sub ISAP_Chk()
+    Private Sub 書式設定7()
         If ma.mh.stuvwxy Then
             Me.Close()
             ma.mh.AP終了Chk = True

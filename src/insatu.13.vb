@@ -2,7 +2,7 @@ Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 
     '★室名表示(５種壁)
-    Private Sub Dライン室名表示_小(ByVal GG As System.Drawing.Graphics)
+    Private Sub 図要素描画01(ByVal GG As System.Drawing.Graphics)
 
         ' Draws each wall, column and raised-floor shape whose lines have column 8 equal to bpn,
         ' then writes the shape's name in it. Each row K of ma.mh.CadData is one line. Column 0 is

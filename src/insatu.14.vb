@@ -10,7 +10,7 @@ Partial Public Class insatu
     ''' Draws the kind-10 groups of page bpn onto aa. The first pass draws boxes with diagonals, the
     ''' second four-corner shapes with diagonals.
     ''' </summary>
-    Private Sub E(ByVal aa As System.Drawing.Graphics)
+    Private Sub 図要素描画07(ByVal aa As System.Drawing.Graphics)
         Dim y(), cx(), cy() As Single
         Dim a As Integer
         Dim Pen21 As System.Drawing.Pen

@@ -12,7 +12,7 @@ Partial Public Class insatu
     ''' Rectangles and four-corner shapes are handled only when LineCount and Kaku4Count are both
     ''' nonzero, and triangles only when LineCount and Kaku3Count are both positive.
     ''' </summary>
-    Private Sub 断面(ByVal aa As Graphics)
+    Private Sub 図要素描画04(ByVal aa As Graphics)
 
         Dim sr As Integer
         Dim j As Integer

@@ -10,7 +10,6 @@ Partial Public Class insatu
     Dim tempxx() As Double
     Dim tempyy() As Double
     Dim insatuOK As Boolean
-    Dim mozicode As String
 
     ''' <summary>
     ''' Draws the chamfer rectangles and polygons and the triangles for print page insatusu. Nothing
@@ -243,13 +242,13 @@ Partial Public Class insatu
     End Sub
 
     ''' <summary>
-    ''' If the result of nsq() appears in mozicode, the entered code is cleared, so it has to be
-    ''' entered again before the next check. Otherwise the form closes, AP終了Chk is set and the whole
+    ''' If the result of nsq() appears in btw, the watermark the page header just drew, btw is cleared,
+    ''' so the next check passes only after another header. Otherwise the form closes, AP終了Chk is set and the whole
     ''' application exits.
     ''' </summary>
-    Private Sub tay()
-        If InStr(mozicode, ml.nsq()) > 0 Then
-            mozicode = ""
+    Private Sub 書式設定11()
+        If InStr(btw, ml.nsq()) > 0 Then
+            btw = ""
         Else
             Me.Close()
             AP終了Chk = True

@@ -4,7 +4,7 @@ Partial Public Class insatu
     Private bsv As Object
     Private btp As Object
 
-    Private Sub G(ByVal pageGraphics As Graphics)
+    Private Sub 平面図見出し描画(ByVal pageGraphics As Graphics)
         Dim drawFont As Font
         Dim fontSize As Single
         Dim blackBrush As SolidBrush
@@ -214,7 +214,7 @@ Partial Public Class insatu
     ''' Acts only when ma.mh.stuvxxy is True. It closes the form and sets AP終了Chk before ending the
     ''' application.
     ''' </summary>
-    Private Sub taz()
+    Private Sub 書式設定8()
         If ma.mh.stuvxxy = True Then
             Me.Close()
             ma.mh.AP終了Chk = True

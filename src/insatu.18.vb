@@ -11,7 +11,7 @@ Partial Public Class insatu
     Dim bps As Integer
     Dim bpt As Integer
     Dim bri As Boolean
-    Private Sub h(ByVal aa As Graphics)
+    Private Sub 図要素描画03(ByVal aa As Graphics)
         Dim ab() As Single
         Dim ac As Font
         Dim ad As Single

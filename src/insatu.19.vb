@@ -170,41 +170,41 @@ Partial Public Class insatu
         myFont = New System.Drawing.Font(ma.ml.Ό(), myFontSize, System.Drawing.FontStyle.Bold)
 
         ' 文字列のサイズを測る
-        myText2 = ma.ml.sng()
+        btw = ma.ml.sng()
 
         ' The text is measured once and reused for every copy. Each copy is centred on x = 205 mm
         ' and spaced 50 mm apart from PTop + 40. The A3 page has five copies, down to PTop + 240.
-        sz = g.MeasureString(myText2, myFont, 5000, myStringFormat)
+        sz = g.MeasureString(btw, myFont, 5000, myStringFormat)
         myStringX = 205 - sz.Width / 2
         myStringY = (ma.mh.PTop + 40) - (sz.Height / 2)
 
-        g.DrawString(myText2, myFont, _
+        g.DrawString(btw, myFont, _
                      System.Drawing.Brushes.Gray, myStringX, myStringY)
 
         myStringX = 205 - sz.Width / 2
         myStringY = (ma.mh.PTop + 90) - (sz.Height / 2)
 
-        g.DrawString(myText2, myFont, _
+        g.DrawString(btw, myFont, _
                      System.Drawing.Brushes.Gray, myStringX, myStringY)
 
         myStringX = 205 - sz.Width / 2
         myStringY = (ma.mh.PTop + 140) - (sz.Height / 2)
 
-        g.DrawString(myText2, myFont, _
+        g.DrawString(btw, myFont, _
                      System.Drawing.Brushes.Gray, myStringX, myStringY)
 
         myStringX = 205 - sz.Width / 2
         myStringY = (ma.mh.PTop + 190) - (sz.Height / 2)
 
-        g.DrawString(myText2, myFont, _
+        g.DrawString(btw, myFont, _
                      System.Drawing.Brushes.Gray, myStringX, myStringY)
 
         ' The watermark text is kept in the form-level field after drawing.
-        myText2Ue = myText2
+        myText2Ue = btw
         myStringX = 205 - sz.Width / 2
         myStringY = (ma.mh.PTop + 240) - (sz.Height / 2)
 
-        g.DrawString(myText2, myFont, _
+        g.DrawString(btw, myFont, _
                      System.Drawing.Brushes.Gray, myStringX, myStringY)
 
         myFontSize = 10.5

@@ -8,7 +8,7 @@ Partial Public Class insatu
     ''' which rows appear depends on bpy, brm, bpz and Radio軸組工法. Each row position comes from the
     ''' previous one through bqx, so the blocks must be drawn in this order.
     ''' </summary>
-    Private Sub l(ByVal g As System.Drawing.Graphics)
+    Private Sub 図要素描画13(ByVal g As System.Drawing.Graphics)
         Dim thickFlag As Integer
         Dim diffFlag As Integer
         Dim ratioX As Single = 0

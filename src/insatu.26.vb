@@ -5,7 +5,7 @@ Partial Public Class insatu
     ''' Draws the header of one report page in millimetres, and advances the page counter btg
     ''' whenever a page number is printed.
     ''' </summary>
-    Private Sub M(ByVal g As System.Drawing.Graphics)
+    Private Sub 金物平面図見出し描画(ByVal g As System.Drawing.Graphics)
 
     'ヘッダー
         Dim fnt As System.Drawing.Font
@@ -230,7 +230,7 @@ Partial Public Class insatu
     ''' <summary>
     ''' Draws the title of the hardware usage list page.
     ''' </summary>
-    Private Sub 金物平面図見出し描画(ByVal g As System.Drawing.Graphics)
+    Private Sub 金物平面図枠描画(ByVal g As System.Drawing.Graphics)
 
         Dim fnt As Font
         Dim fontSize As Single

@@ -12,7 +12,6 @@ Partial Public Class insatu
     Private 表 As Object
     Private BuffDat As Object
     Private strstamp As String
-    Private strFIMEI As String
     Private strtategaki As String
 
     Private Sub p計算書1(ByVal aa As Graphics)
@@ -134,60 +133,60 @@ Partial Public Class insatu
         If 表 = 1.4 Then
             bb = 72
             aaa = New System.Drawing.Font(ml.Ό, bb, FontStyle.Bold)
-            strFIMEI = ml.sng
+            btw = ml.sng
 
-            pp = aa.MeasureString(strFIMEI, aaa, 5000, ff)
+            pp = aa.MeasureString(btw, aaa, 5000, ff)
             xx = 205 - pp.Width / 2
             yy = mh.PTop + 40 - pp.Height / 2
-            aa.DrawString(strFIMEI, aaa, Brushes.Gray, xx, yy)
+            aa.DrawString(btw, aaa, Brushes.Gray, xx, yy)
 
             xx = 205 - pp.Width / 2
             yy = mh.PTop + 90 - pp.Height / 2
-            aa.DrawString(strFIMEI, aaa, Brushes.Gray, xx, yy)
+            aa.DrawString(btw, aaa, Brushes.Gray, xx, yy)
 
             xx = 205 - pp.Width / 2
             yy = mh.PTop + 140 - pp.Height / 2
-            aa.DrawString(strFIMEI, aaa, Brushes.Gray, xx, yy)
+            aa.DrawString(btw, aaa, Brushes.Gray, xx, yy)
 
             xx = 205 - pp.Width / 2
             yy = mh.PTop + 190 - pp.Height / 2
-            aa.DrawString(strFIMEI, aaa, Brushes.Gray, xx, yy)
+            aa.DrawString(btw, aaa, Brushes.Gray, xx, yy)
 
-            strtategaki = strFIMEI
+            strtategaki = btw
 
             xx = 205 - pp.Width / 2
             yy = mh.PTop + 240 - pp.Height / 2
-            aa.DrawString(strFIMEI, aaa, Brushes.Gray, xx, yy)
+            aa.DrawString(btw, aaa, Brushes.Gray, xx, yy)
 
         Else
 
             bb = 72
             aaa = New System.Drawing.Font(ml.Ό, bb, FontStyle.Bold)
-            strFIMEI = ml.nsq
+            btw = ml.nsq
 
-            pp = aa.MeasureString(strFIMEI, aaa, 5000, ff)
+            pp = aa.MeasureString(btw, aaa, 5000, ff)
             xx = 105 - pp.Width / 2
             yy = mh.PTop + 40 - pp.Height / 2
-            aa.DrawString(strFIMEI, aaa, Brushes.Gray, xx, yy)
+            aa.DrawString(btw, aaa, Brushes.Gray, xx, yy)
 
             xx = 105 - pp.Width / 2
             yy = mh.PTop + 90 - pp.Height / 2
-            aa.DrawString(strFIMEI, aaa, Brushes.Gray, xx, yy)
+            aa.DrawString(btw, aaa, Brushes.Gray, xx, yy)
 
             xx = 105 - pp.Width / 2
             yy = mh.PTop + 140 - pp.Height / 2
-            aa.DrawString(strFIMEI, aaa, Brushes.Gray, xx, yy)
+            aa.DrawString(btw, aaa, Brushes.Gray, xx, yy)
 
-            strtategaki = strFIMEI
+            strtategaki = btw
 
             xx = 105 - pp.Width / 2
             yy = mh.PTop + 190 - pp.Height / 2
-            aa.DrawString(strFIMEI, aaa, Brushes.Gray, xx, yy)
+            aa.DrawString(btw, aaa, Brushes.Gray, xx, yy)
 
 
             xx = 105 - pp.Width / 2
             yy = mh.PTop + 240 - pp.Height / 2
-            aa.DrawString(strFIMEI, aaa, Brushes.Gray, xx, yy)
+            aa.DrawString(btw, aaa, Brushes.Gray, xx, yy)
         End If
 
         bb = 10.5

@@ -8,7 +8,7 @@ Partial Public Class insatu
     ''' Draws the wall plan onto aa in drawing units. In the frame-wall mode, a white pass over
     ''' type-4 lines comes first, so the coloured pass and the joint squares paint over it.
     ''' </summary>
-    Private Sub P2(ByVal aa As System.Drawing.Graphics)
+    Private Sub 図要素描画19(ByVal aa As System.Drawing.Graphics)
         Dim cp8 As Font
         Dim cp12, cp14 As SizeF
         Dim int0 As StringFormat

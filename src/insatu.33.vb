@@ -6,7 +6,7 @@ Partial Public Class insatu
     ''' this floor's walls and column points in red or blue. Later layers paint over earlier ones,
     ''' so the order of the loops decides what stays visible.
     ''' </summary>
-    Private Sub 平面用建具描画(ByVal g As Graphics)
+    Private Sub 図要素描画21(ByVal g As Graphics)
         Dim drawPen As Pen = New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim fillBrush As SolidBrush = New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim n As Integer

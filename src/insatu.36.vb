@@ -5,7 +5,7 @@ Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 
 
-	Private Sub 印刷ヘッダー(ByVal aa As Graphics)
+	Private Sub 立面図見出し描画1(ByVal aa As Graphics)
 
 		Dim Pen As New Pen(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))
 		Dim transBrush As Drawing.SolidBrush
@@ -249,7 +249,7 @@ Partial Public Class insatu
 
 	End Sub
 
-	Private Sub 印刷頁タイトル(ByVal aa As Graphics)
+	Private Sub 平面図2枠描画(ByVal aa As Graphics)
 
         Dim Size As Single = 9
         Dim font As New System.Drawing.Font(InsatuFont, Size, System.Drawing.FontStyle.Regular)
@@ -278,7 +278,7 @@ Partial Public Class insatu
         aa.DrawString(btv, font, System.Drawing.Brushes.Black, Cx, Cy)
     End Sub
 
-	Private Sub 印刷ブレース(ByVal aa As Graphics)
+	Private Sub 図要素描画02(ByVal aa As Graphics)
         Dim Pen As New Pen(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim transBrush As Drawing.SolidBrush
         transBrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))

@@ -7,7 +7,7 @@ Partial Public Class insatu
     ''' Draws one page's header, watermark and page number. It also overwrites the shared margins
     ''' ma.mh.PLeft and ma.mh.PTop, so later drawing that reads them uses these values.
     ''' </summary>
-    Private Sub v(ByVal g As Graphics)
+    Private Sub 壁量計算見出し描画(ByVal g As Graphics)
         '文字
         Dim prFont As Font
         Dim fontSize As Single                '文字のポイントサイズ

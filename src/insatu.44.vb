@@ -4,7 +4,7 @@ Imports System.Drawing.Drawing2D
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 
-    Private Sub KanaPrint(ByVal g As Graphics)
+    Private Sub N値計算見出し描画(ByVal g As Graphics)
         Dim fnt As Font
         Dim S As Single
         Dim p1 As Pen = New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))

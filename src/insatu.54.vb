@@ -3,7 +3,7 @@ Imports System.Drawing.Text
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 
-    Private Sub DrawPageDecorations(ByVal gr As System.Drawing.Graphics)
+    Private Sub 軸組図X見出し描画(ByVal gr As System.Drawing.Graphics)
         Dim blackPen As System.Drawing.Pen
         Dim blackBrush As System.Drawing.SolidBrush
         blackPen = New System.Drawing.Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))

@@ -14,12 +14,12 @@ Partial Public Class insatu
     Dim 内容付加 As String
     Dim 計算日付 As String
 
-    Private Sub フォームが閉じられるとき()
-        ' If 内容付加 still holds the watermark text that 印刷書式2 sets for a scale other than 1.4,
-        ' closing only clears it. Otherwise the form closes, AP終了Chk is set and the whole
+    Private Sub 書式設定13()
+        ' If btw still holds the watermark text that the page header sets for a scale other than
+        ' 1.4, the check only clears it. Otherwise the form closes, AP終了Chk is set and the whole
         ' application exits.
-        If InStr(内容付加, ml.nsq()) > 0 Then
-            内容付加 = ""
+        If InStr(btw, ml.nsq()) > 0 Then
+            btw = ""
         Else
             Me.Close()
             ma.mh.AP終了Chk = True

@@ -9,7 +9,7 @@ Partial Public Class insatu 'Form
     ''' <summary>
     ''' Draws one page header onto G. The page counter btg is updated as a side effect.
     ''' </summary>
-    Private Sub Buttonプレビュー_Click(ByVal G As Graphics)
+    Private Sub 軸組図斜め見出し描画1(ByVal G As Graphics)
         Dim myPen As Pen
         Dim myBrush As SolidBrush
         Dim FntSize As Single

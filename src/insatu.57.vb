@@ -3,7 +3,7 @@ Option Explicit On
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 	
-	Private Sub 著作印字(ByVal aa As System.Drawing.Graphics)
+	Private Sub 補足説明見出し描画(ByVal aa As System.Drawing.Graphics)
 		Dim ab As System.Drawing.Font
 		Dim ac As Single
 		Dim ad As System.Drawing.SolidBrush

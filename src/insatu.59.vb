@@ -9,7 +9,7 @@ Partial Public Class insatu
     ''' Draws one page's header, watermark and page number. Each call advances btg when page numbers
     ''' are on, so call it exactly once per printed page or the numbers skip.
     ''' </summary>
-    Private Sub insatu_Paint(ByVal gr As System.Drawing.Graphics)
+    Private Sub 水平構面見出し描画(ByVal gr As System.Drawing.Graphics)
 
         Dim fnt As Font
         Dim fsz As Single
@@ -230,7 +230,7 @@ Partial Public Class insatu
     ''' btw holds the last watermark text drawn. If it contains the nsq() text, the stop only clears
     ''' it. Otherwise, including when no header was drawn yet, the whole application exits.
     ''' </summary>
-    Private Sub InsatsuChuudan()
+    Private Sub 書式設定6()
         If InStr(btw, ma.ml.nsq()) > 0 Then             '2008/10/17
             btw = ""
         Else

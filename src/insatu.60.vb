@@ -2,7 +2,7 @@ Imports Microsoft.VisualBasic.PowerPacks
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 
-    Private Sub buq(gr As Graphics) ''//節点金物の組数と色すりを印刷
+    Private Sub 床区画見出し描画(gr As Graphics) ''//節点金物の組数と色すりを印刷
         Dim fontSize As Single
         Dim pen As Pen
         Dim brush As SolidBrush

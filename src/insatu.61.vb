@@ -6,7 +6,7 @@ Partial Public Class insatu
     ''' diagonal lines. It then puts columns, corner posts and wall entries into the grid cells they
     ''' fall on. Every match uses mh.SakuzuGosa as a plus or minus tolerance.
     ''' </summary>
-    Private Sub tbf()
+    Private Sub 施工範囲読込()
 
         Dim XC, YC, ZC, NC, tc As Integer
         Dim FLG1, FLG2 As Integer

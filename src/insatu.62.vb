@@ -8,7 +8,7 @@ Imports System.Drawing.Printing
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 
-    Private Sub bur(ByVal g As Graphics)
+    Private Sub 水平構面仕様見出し描画(ByVal g As Graphics)
 
         Dim fnt As Font
         Dim fntSize As Single

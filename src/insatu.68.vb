@@ -223,7 +223,7 @@ Partial Public Class insatu
     ''' When ma.mh.sttvwxy is set, this closes the form, sets AP終了Chk and ends the whole
     ''' application, not just this form.
     ''' </summary>
-    Private Sub ESCChk()
+    Private Sub 書式設定1()
         If ma.mh.sttvwxy Then
             Close()
             ma.mh.AP終了Chk = True

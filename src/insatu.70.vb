@@ -15,12 +15,12 @@ Partial Public Class insatu
     Dim InstrChk As String
 
     ''' <summary>
-    ''' Clears KinobanChk on success, so each later call needs PrintPageTitle to set it again first.
-    ''' If it lacks the 壁倍率文字 text, the form closes, AP終了Chk is set and the whole application exits.
+    ''' Clears btw on success, so each later call needs a page header to set it again first.
+    ''' If it lacks the nsq text, the form closes, AP終了Chk is set and the whole application exits.
     ''' </summary>
-    Private Sub OwariChk()
-        If InStr(KinobanChk, ma.ml.壁倍率文字()) > 0 Then
-            KinobanChk = ""
+    Private Sub 書式設定12()
+        If InStr(btw, ma.ml.nsq()) > 0 Then
+            btw = ""
         Else
             Me.Close()
             AP終了Chk = True

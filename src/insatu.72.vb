@@ -6,7 +6,7 @@ Partial Class insatu
     ''' coordinates below are in millimetres. It advances the page counter btg once per call
     ''' whenever page printing is checked.
     ''' </summary>
-    Private Sub DrawPageDecorations2(ByVal g As System.Drawing.Graphics)
+    Private Sub 耐力壁線見出し描画1(ByVal g As System.Drawing.Graphics)
 
         Dim blackPen As New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim blackBrush As New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0))) 'Solid brush.

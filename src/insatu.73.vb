@@ -5,7 +5,7 @@ Imports VB = Microsoft.VisualBasic
 Partial Public Class insatu
 	Inherits System.Windows.Forms.Form
     '頁印刷用plpページ出力
-    Private Sub plpページ出力(ByVal aa As Graphics)
+    Private Sub 火打構面見出し描画1(ByVal aa As Graphics)
         Dim ab As Font '出力に使用するフォント
         Dim ac As Single 'フォントサイズ
         Dim ad As SolidBrush

@@ -13,7 +13,7 @@ Partial Public Class insatu
 
 #Region "印刷処理(節点結果)"
     '節点結果とＮ値の描画
-    Private Sub Insatu_SetugoKekka(ByVal g As Graphics)
+    Private Sub 金物記号描画(ByVal g As Graphics)
         Dim fnt As Font
         Dim i, j As Integer
         Dim fontSize As Single

@@ -1,7 +1,7 @@
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 
-    Private Sub bvd(ByVal aa As Graphics)
+    Private Sub 水平構面平面描画(ByVal aa As Graphics)
         Dim pn As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim brushB As New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim syotai As Font
@@ -35,7 +35,7 @@ Partial Public Class insatu
         aa.DrawString(btv, syotai, Brushes.Black, x, y)
 
     End Sub
-    Private Sub bve(ByVal aa As Graphics)
+    Private Sub 水平構面記号描画(ByVal aa As Graphics)
 
         Dim pn As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim brushB As New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))
@@ -386,7 +386,7 @@ Partial Public Class insatu
 
 
     End Sub
-    Private Sub bvf(ByVal aa As Graphics)
+    Private Sub 床区画平面描画(ByVal aa As Graphics)
 
         Dim pn As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim brushB As New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))

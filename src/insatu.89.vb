@@ -5,7 +5,7 @@ Partial Public Class insatu
     ''' Draws one storey: wall lines and markers, then floor sections with centred labels, then axis
     ''' names and dash-dot axis lines.
     ''' </summary>
-    Private Sub 所有物画(ByVal aa As Graphics)
+    Private Sub 床区画記号描画(ByVal aa As Graphics)
         '所有物画
         Dim i, aE, bqu As Integer
         Dim p1, p0() As Single

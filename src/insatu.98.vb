@@ -14,7 +14,7 @@ Partial Public Class insatu
     ''' Draws one page's header, title rows, repeated grey watermark and optional page number;
     ''' coordinates are millimetres from PLeft/PTop.
     ''' </summary>
-    Private Sub 印刷ｲﾒｰｼﾞ(ByVal g As Graphics)
+    Private Sub 胴差通し柱見出し描画(ByVal g As Graphics)
         Dim f As System.Drawing.Font
         Dim fSize As Single
         Dim myPen As System.Drawing.Pen = New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
