@@ -1653,7 +1653,7 @@ Print_Page5_1:
             If Check壁率比.Checked = True And Check14床面積.Checked = True Then
                 brj = 1
                 平面図A3見出し描画(e.Graphics)
-                壁率比平面描画(e.Graphics)
+                図要素描画13(e.Graphics)
                 区画描画Chk = True
                 図要素描画03(e.Graphics)
                 図要素描画01(e.Graphics)
@@ -3099,7 +3099,7 @@ N値計算印刷:
                 bta = True
                 Call 図要素描画03(e.Graphics)
                 Call 水平構面要素描画1(e.Graphics)
-                Call 水平構面要素描画2(e.Graphics)
+                Call 図要素描画04(e.Graphics)
                 Call 図要素描画02(e.Graphics)
                 Call 図要素描画05(e.Graphics)
                 Call 水平構面記号描画(e.Graphics)

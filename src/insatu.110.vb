@@ -19,12 +19,7 @@ Partial Public Class insatu
         Dim bt軸組 As Boolean
         Dim bt建築士Ver As Integer
         Dim st日付印字 As String
-        Dim bt印刷縮小 As Single
         Dim bt画面延長 As Boolean
-        Dim bt印刷開始位置X As Single
-        Dim bt印刷開始位置Y As Single
-        Dim bt印刷サイズX As Single
-        Dim bt印刷サイズY As Single
         Dim bt印刷部数 As Double
         Dim bt立面改行1 As Integer
         Dim bt立面改行2 As Integer
@@ -336,7 +331,7 @@ hh181:
             mh.Pinsatu = Trim(Comboプリンター.Text)
             mh.Pinsatu2 = Combo給紙.Text
 
-            bt印刷縮小 = 1
+            bto = 1
 
             bt画面延長 = False
 
@@ -366,16 +361,16 @@ hh181:
                                     MessageBoxIcon.Warning)
 #Enable Warning BC42016 ' 暗黙的な型変換 'System.Windows.Forms.DialogResult' から 'String' への変換です。
 hh114:
-            bt印刷開始位置X = 0
-            bt印刷開始位置Y = 0
+            bpu = 0
+            bpv = 0
 
             ' PrintableArea is in hundredths of an inch, so multiplying by 0.254 gives
             ' millimetres; a width of 827 gives 210.06 mm. These are read before the chosen paper
             ' is assigned below, so they come from the page settings PrintDocument1 already holds.
-            bt印刷開始位置X = ((PrintDocument1.DefaultPageSettings.PrintableArea.X) * 0.254)
-            bt印刷開始位置Y = ((PrintDocument1.DefaultPageSettings.PrintableArea.Y) * 0.254)
-            bt印刷サイズX = ((PrintDocument1.DefaultPageSettings.PrintableArea.Width) * 0.254)
-            bt印刷サイズY = ((PrintDocument1.DefaultPageSettings.PrintableArea.Height) * 0.254)
+            bpu = ((PrintDocument1.DefaultPageSettings.PrintableArea.X) * 0.254)
+            bpv = ((PrintDocument1.DefaultPageSettings.PrintableArea.Y) * 0.254)
+            bps = ((PrintDocument1.DefaultPageSettings.PrintableArea.Width) * 0.254)
+            bpt = ((PrintDocument1.DefaultPageSettings.PrintableArea.Height) * 0.254)
 
 
             ' With the offset correction ticked, fixed millimetre values replace the printer's
@@ -383,15 +378,15 @@ hh114:
             ' 297; any other gets a 5 mm margin: 210 − 2 × 5 = 200 and 297 − 2 × 5 = 287.
             If Checkズレ修正.Checked = True Then
                 If InStr(mh.Pinsatu, ml.sny) > 0 Or InStr(mh.Pinsatu, ml.snz) > 0 Then
-                    bt印刷開始位置X = 0
-                    bt印刷開始位置Y = 0
-                    bt印刷サイズX = 210
-                    bt印刷サイズY = 297
+                    bpu = 0
+                    bpv = 0
+                    bps = 210
+                    bpt = 297
                 Else
-                    bt印刷開始位置X = 5
-                    bt印刷開始位置Y = 5
-                    bt印刷サイズX = 200
-                    bt印刷サイズY = 287
+                    bpu = 5
+                    bpv = 5
+                    bps = 200
+                    bpt = 287
                 End If
             End If
 
@@ -525,7 +520,7 @@ hh114:
                 If Check直下率.Checked = True Then
                     bt印刷参照通芯 = 2
                     PrintPreviewDialog1.PrintPreviewControl.StartPage = 0
-                    bt印刷縮小 = 1
+                    bto = 1
                     PrintPreviewDialog1.WindowState = System.Windows.Forms.FormWindowState.Maximized
                     PrintDocument1.DefaultPageSettings.Landscape = False
                     PrintDocument1.DocumentName = mh.Komoku(0)
@@ -554,7 +549,7 @@ hh114:
                             Exit Sub
                         Else
                             PrintPreviewDialog1.PrintPreviewControl.StartPage = 0
-                            bt印刷縮小 = 1
+                            bto = 1
                             PrintPreviewDialog1.WindowState = System.Windows.Forms.FormWindowState.Maximized
                             PrintDocument1.DefaultPageSettings.Landscape = False
                             PrintDocument1.DocumentName = mh.Komoku(0)
@@ -584,23 +579,23 @@ hh116:
 hh117:
                 ' The page is landscape, so the printable height becomes the X size and the width
                 ' the Y size.
-                bt印刷開始位置X = ((PrintDocument2.DefaultPageSettings.PrintableArea.X) * 0.254)
-                bt印刷開始位置Y = ((PrintDocument2.DefaultPageSettings.PrintableArea.Y) * 0.254)
-                bt印刷サイズX = ((PrintDocument2.DefaultPageSettings.PrintableArea.Height) * 0.254)
-                bt印刷サイズY = ((PrintDocument2.DefaultPageSettings.PrintableArea.Width) * 0.254)
+                bpu = ((PrintDocument2.DefaultPageSettings.PrintableArea.X) * 0.254)
+                bpv = ((PrintDocument2.DefaultPageSettings.PrintableArea.Y) * 0.254)
+                bps = ((PrintDocument2.DefaultPageSettings.PrintableArea.Height) * 0.254)
+                bpt = ((PrintDocument2.DefaultPageSettings.PrintableArea.Width) * 0.254)
 
                 If Check床倍率印刷.Checked = False Then
                     If Checkズレ修正.Checked = True Then
                         If InStr(mh.Pinsatu, ml.sny) > 0 Or InStr(mh.Pinsatu, ml.snz) > 0 Then
-                            bt印刷開始位置X = 0
-                            bt印刷開始位置Y = 0
-                            bt印刷サイズX = 420
-                            bt印刷サイズY = 297
+                            bpu = 0
+                            bpv = 0
+                            bps = 420
+                            bpt = 297
                         Else
-                            bt印刷開始位置X = 5
-                            bt印刷開始位置Y = 5
-                            bt印刷サイズX = 410
-                            bt印刷サイズY = 287
+                            bpu = 5
+                            bpv = 5
+                            bps = 410
+                            bpt = 287
                         End If
                     End If
                 Else
@@ -608,15 +603,15 @@ hh117:
                     ' pages use 420 × 297, or 410 × 287.
                     If Checkズレ修正.Checked = True Then
                         If InStr(mh.Pinsatu, ml.sny) > 0 Or InStr(mh.Pinsatu, ml.snz) > 0 Then
-                            bt印刷開始位置X = 0
-                            bt印刷開始位置Y = 0
-                            bt印刷サイズX = 297
-                            bt印刷サイズY = 210
+                            bpu = 0
+                            bpv = 0
+                            bps = 297
+                            bpt = 210
                         Else
-                            bt印刷開始位置X = 5
-                            bt印刷開始位置Y = 5
-                            bt印刷サイズX = 287
-                            bt印刷サイズY = 200
+                            bpu = 5
+                            bpv = 5
+                            bps = 287
+                            bpt = 200
                         End If
                     End If
                 End If
@@ -657,26 +652,26 @@ hh117:
                     Exit Sub
 hh118:
                     PrintPreviewDialog1.PrintPreviewControl.StartPage = 0
-                    ' Tag 3 sets bt印刷縮小 to 1.4, while the other previews use 1.
-                    bt印刷縮小 = 1.4
+                    ' Tag 3 sets bto to 1.4, while the other previews use 1.
+                    bto = 1.4
                     PrintDocument3.DefaultPageSettings.PaperSize = 用紙選択List.SelectedItem
                     PrintDocument3.DefaultPageSettings.Landscape = True
-                    bt印刷開始位置X = ((PrintDocument3.DefaultPageSettings.PrintableArea.X) * 0.254)
-                    bt印刷開始位置Y = ((PrintDocument3.DefaultPageSettings.PrintableArea.Y) * 0.254)
-                    bt印刷サイズX = ((PrintDocument3.DefaultPageSettings.PrintableArea.Height) * 0.254)
-                    bt印刷サイズY = ((PrintDocument3.DefaultPageSettings.PrintableArea.Width) * 0.254)
+                    bpu = ((PrintDocument3.DefaultPageSettings.PrintableArea.X) * 0.254)
+                    bpv = ((PrintDocument3.DefaultPageSettings.PrintableArea.Y) * 0.254)
+                    bps = ((PrintDocument3.DefaultPageSettings.PrintableArea.Height) * 0.254)
+                    bpt = ((PrintDocument3.DefaultPageSettings.PrintableArea.Width) * 0.254)
 
                     If Checkズレ修正.Checked = True Then
                         If InStr(mh.Pinsatu, ml.sny) > 0 Or InStr(mh.Pinsatu, ml.snz) > 0 Then
-                            bt印刷開始位置X = 0
-                            bt印刷開始位置Y = 0
-                            bt印刷サイズX = 420
-                            bt印刷サイズY = 297
+                            bpu = 0
+                            bpv = 0
+                            bps = 420
+                            bpt = 297
                         Else
-                            bt印刷開始位置X = 5
-                            bt印刷開始位置Y = 5
-                            bt印刷サイズX = 410
-                            bt印刷サイズY = 287
+                            bpu = 5
+                            bpv = 5
+                            bps = 410
+                            bpt = 287
                         End If
                     End If
 
@@ -717,25 +712,25 @@ hh118:
                         Exit Sub
 hh119:
                         PrintPreviewDialog1.PrintPreviewControl.StartPage = 0
-                        bt印刷縮小 = 1.4
+                        bto = 1.4
                         PrintDocument3.DefaultPageSettings.PaperSize = 用紙選択List.SelectedItem
                         PrintDocument3.DefaultPageSettings.Landscape = True
-                        bt印刷開始位置X = ((PrintDocument3.DefaultPageSettings.PrintableArea.X) * 0.254)
-                        bt印刷開始位置Y = ((PrintDocument3.DefaultPageSettings.PrintableArea.Y) * 0.254)
-                        bt印刷サイズX = ((PrintDocument3.DefaultPageSettings.PrintableArea.Height) * 0.254)
-                        bt印刷サイズY = ((PrintDocument3.DefaultPageSettings.PrintableArea.Width) * 0.254)
+                        bpu = ((PrintDocument3.DefaultPageSettings.PrintableArea.X) * 0.254)
+                        bpv = ((PrintDocument3.DefaultPageSettings.PrintableArea.Y) * 0.254)
+                        bps = ((PrintDocument3.DefaultPageSettings.PrintableArea.Height) * 0.254)
+                        bpt = ((PrintDocument3.DefaultPageSettings.PrintableArea.Width) * 0.254)
 
                         If Checkズレ修正.Checked = True Then
                             If InStr(mh.Pinsatu, ml.sny) > 0 Or InStr(mh.Pinsatu, ml.snz) > 0 Then
-                                bt印刷開始位置X = 0
-                                bt印刷開始位置Y = 0
-                                bt印刷サイズX = 420
-                                bt印刷サイズY = 297
+                                bpu = 0
+                                bpv = 0
+                                bps = 420
+                                bpt = 297
                             Else
-                                bt印刷開始位置X = 5
-                                bt印刷開始位置Y = 5
-                                bt印刷サイズX = 410
-                                bt印刷サイズY = 287
+                                bpu = 5
+                                bpv = 5
+                                bps = 410
+                                bpt = 287
                             End If
                         End If
 

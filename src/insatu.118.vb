@@ -3,7 +3,7 @@ Imports Microsoft.VisualBasic.CompilerServices
 Partial Public Class insatu
     Inherits Form
 
-    Private Sub 壁率比平面描画(aa As System.Drawing.Graphics)
+    Private Sub 柱負担面積図描画1(aa As System.Drawing.Graphics)
         Dim sp As New System.Drawing.StringFormat
 
         Dim GRAPHPEN As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
@@ -30,7 +30,7 @@ Partial Public Class insatu
         aa.DrawString(btv, mojifont, Brushes.Black, PX, PY)
     End Sub
 
-    Private Sub 柱負担面積図描画1(aa As System.Drawing.Graphics)
+    Private Sub 柱負担面積図描画2(aa As System.Drawing.Graphics)
         Dim sp As New System.Drawing.StringFormat
         Dim GRAPHPEN As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim GRAPHBRS As New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))

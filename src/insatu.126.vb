@@ -2062,9 +2062,6 @@ L3:
         End If
         If floorNo = 2 And (ma.mh.Kaidate = 1 Or ma.mh.Kaidate = 2) Then
         End If
-        ' The Graphics passed in is disposed here, after the last pass. Nothing may draw on g
-        ' after this line.
-        g.Dispose()
 
     End Sub
 

@@ -1816,9 +1816,6 @@ h_Kaidan3:
 
 h_Kaidan4:
 
-        ' The Graphics passed in is disposed here on every path, including both GoTo h_Kaidan4
-        ' exits. The caller must not draw on it or dispose it again after this returns.
-        gr.Dispose()
 
 
     End Sub

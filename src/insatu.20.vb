@@ -1,23 +1,18 @@
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' Index into every ma.mh array these drawing routines read.
-    ''' </summary>
-    Dim hosuu As Integer
     Dim 長辺Y As Object
     Dim 短辺X As Object
     Dim h1 As Object
     Dim h2 As Object
     Dim jisyakubetu2 As Object
-    Dim 出力率 As Object
     Dim 文字 As String
 
     ''' <summary>
     ''' Draws a ringed cross with a label to its left at the JusinX/JusinY point and another at the
     ''' GosinX/GosinY point. These are red and blue when colour printing is on, black otherwise.
     ''' </summary>
-    Private Sub 室内線(ByVal ｇ As System.Drawing.Graphics)
+    Private Sub 図要素描画15(ByVal ｇ As System.Drawing.Graphics)
         Dim P6 As Pen = New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim b6 As SolidBrush = New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))
 
@@ -29,10 +24,10 @@ Partial Public Class insatu
 
         Dim sf As StringFormat = New StringFormat()
 
-        ' The 9-point font above is replaced here. At 出力率 1.4 the size becomes Fix(800 / 1.4) =
+        ' The 9-point font above is replaced here. At bto 1.4 the size becomes Fix(800 / 1.4) =
         ' 571.
         j3 = 800
-        If 出力率 = 1.4 Then j3 = Fix(j3 / 1.4)
+        If bto = 1.4 Then j3 = Fix(j3 / 1.4)
         If ma.mh.InsatuFont = ma.ml.Ό Then
             F1 = New Font(ma.ml.kty, j3, FontStyle.Regular)
         Else
@@ -46,19 +41,19 @@ Partial Public Class insatu
             b6 = New SolidBrush(Drawing.Color.Black)
         End If
 
-        ' At 出力率 1.4 the marker shrinks by about the same factor: radius 70 instead of 100, cross
+        ' At bto 1.4 the marker shrinks by about the same factor: radius 70 instead of 100, cross
         ' arms 140 instead of 200, pen 20 instead of 30.
-        If 出力率 = 1.4 Then
+        If bto = 1.4 Then
             P6.Width = 20
-            XY6(1) = Int(ma.mh.JusinX(hosuu))
-            XY6(2) = Int(ma.mh.JusinY(hosuu))
+            XY6(1) = Int(ma.mh.JusinX(bpn))
+            XY6(2) = Int(ma.mh.JusinY(bpn))
             ｇ.DrawEllipse(P6, XY6(1) - 70, XY6(2) - 70, 140, 140)
             ｇ.DrawLine(P6, XY6(1), XY6(2) - 140, XY6(1), XY6(2) + 140)   '直線
             ｇ.DrawLine(P6, XY6(1) - 140, XY6(2), XY6(1) + 140, XY6(2))   '直線
         Else
             P6.Width = 30
-            XY6(1) = Int(ma.mh.JusinX(hosuu))
-            XY6(2) = Int(ma.mh.JusinY(hosuu))
+            XY6(1) = Int(ma.mh.JusinX(bpn))
+            XY6(2) = Int(ma.mh.JusinY(bpn))
             ｇ.DrawEllipse(P6, XY6(1) - 100, XY6(2) - 100, 200, 200)
             ｇ.DrawLine(P6, XY6(1), XY6(2) - 200, XY6(1), XY6(2) + 200)   '直線
             ｇ.DrawLine(P6, XY6(1) - 200, XY6(2), XY6(1) + 200, XY6(2))   '直線
@@ -75,8 +70,8 @@ Partial Public Class insatu
 
         ' The label's right edge stops 200 units left of the marker centre, and the label is
         ' centred vertically on the point. The 1000 passed to MeasureString is a wrap width.
-        s4 = Int(ma.mh.JusinX(hosuu)) - stringSize.Width - 200
-        s5 = -Int(ma.mh.JusinY(hosuu)) - stringSize.Height / 2
+        s4 = Int(ma.mh.JusinX(bpn)) - stringSize.Width - 200
+        s5 = -Int(ma.mh.JusinY(bpn)) - stringSize.Height / 2
         ｇ.DrawString(文字, F1, b6, s4, s5)
         ｇ.ScaleTransform(1, -1)
         If Checkカラー印刷.Checked = True Then
@@ -86,17 +81,17 @@ Partial Public Class insatu
             P6 = New Pen(Brushes.Black)
             b6 = New SolidBrush(Drawing.Color.Black)
         End If
-        If 出力率 = 1.4 Then
+        If bto = 1.4 Then
             P6.Width = 20
-            XY6(1) = Int(ma.mh.GosinX(hosuu))
-            XY6(2) = Int(ma.mh.GosinY(hosuu))
+            XY6(1) = Int(ma.mh.GosinX(bpn))
+            XY6(2) = Int(ma.mh.GosinY(bpn))
             ｇ.DrawEllipse(P6, XY6(1) - 70, XY6(2) - 70, 140, 140)
             ｇ.DrawLine(P6, XY6(1), XY6(2) - 140, XY6(1), XY6(2) + 140)   '直線
             ｇ.DrawLine(P6, XY6(1) - 140, XY6(2), XY6(1) + 140, XY6(2))   '直線
         Else
             P6.Width = 30
-            XY6(1) = Int(ma.mh.GosinX(hosuu))
-            XY6(2) = Int(ma.mh.GosinY(hosuu))
+            XY6(1) = Int(ma.mh.GosinX(bpn))
+            XY6(2) = Int(ma.mh.GosinY(bpn))
             ｇ.DrawEllipse(P6, XY6(1) - 100, XY6(2) - 100, 200, 200)
             ｇ.DrawLine(P6, XY6(1), XY6(2) - 200, XY6(1), XY6(2) + 200)   '直線
             ｇ.DrawLine(P6, XY6(1) - 200, XY6(2), XY6(1) + 200, XY6(2))   '直線
@@ -107,8 +102,8 @@ Partial Public Class insatu
         文字 = ma.ml.Πж
         stringSize = ｇ.MeasureString(文字, F1, 1000, sf)
 
-        s4 = Int(ma.mh.GosinX(hosuu)) - stringSize.Width - 200
-        s5 = -Int(ma.mh.GosinY(hosuu)) - stringSize.Height / 2
+        s4 = Int(ma.mh.GosinX(bpn)) - stringSize.Width - 200
+        s5 = -Int(ma.mh.GosinY(bpn)) - stringSize.Height / 2
         ｇ.DrawString(文字, F1, b6, s4, s5)
         ｇ.ScaleTransform(1, -1)
 
@@ -132,7 +127,7 @@ Partial Public Class insatu
         If jisyakubetu2 = 0 Then Exit Sub
 
         j3 = 800
-        If 出力率 = 1.4 Then j3 = Fix(j3 / 1.4)
+        If bto = 1.4 Then j3 = Fix(j3 / 1.4)
         If ma.mh.InsatuFont = ma.ml.Ό Then
             F1 = New Font(ma.ml.kty, j3, FontStyle.Regular)
         Else
@@ -152,14 +147,14 @@ Partial Public Class insatu
                 b6 = New SolidBrush(Drawing.Color.Black)
             End If
             P6.Width = 30
-            XY6(1) = ma.mh.MaxWidthX1(hosuu)
-            XY6(2) = ma.mh.MaxWidthY1(hosuu)
+            XY6(1) = ma.mh.MaxWidthX1(bpn)
+            XY6(2) = ma.mh.MaxWidthY1(bpn)
             ｇ.DrawEllipse(P6, XY6(1) - 50, XY6(2) - 50, 100, 100)
             ''文字
             ｇ.ScaleTransform(1, -1)
             Dim stringSize As SizeF = ｇ.MeasureString(文字, F1, 1000, sf)
-            s4 = ma.mh.MaxWidthX1(hosuu) - stringSize.Width - 80
-            s5 = -ma.mh.MaxWidthY1(hosuu) + 80
+            s4 = ma.mh.MaxWidthX1(bpn) - stringSize.Width - 80
+            s5 = -ma.mh.MaxWidthY1(bpn) + 80
             ｇ.DrawString(文字, F1, b6, s4, s5)
             ｇ.ScaleTransform(1, -1)
         ElseIf jisyakubetu2 = 2 Then
@@ -171,14 +166,14 @@ Partial Public Class insatu
                 b6 = New SolidBrush(Drawing.Color.Black)
             End If
             P6.Width = 30
-            XY6(1) = ma.mh.MaxWidthX1(hosuu)
-            XY6(2) = ma.mh.MaxWidthY2(hosuu)
+            XY6(1) = ma.mh.MaxWidthX1(bpn)
+            XY6(2) = ma.mh.MaxWidthY2(bpn)
             ｇ.DrawEllipse(P6, XY6(1) - 50, XY6(2) - 50, 100, 100)
             ''文字
             ｇ.ScaleTransform(1, -1)
             Dim stringSize As SizeF = ｇ.MeasureString(文字, F1, 1000, sf)
-            s4 = ma.mh.MaxWidthX1(hosuu) - 80 - stringSize.Width
-            s5 = -ma.mh.MaxWidthY2(hosuu) - 80 - stringSize.Height
+            s4 = ma.mh.MaxWidthX1(bpn) - 80 - stringSize.Width
+            s5 = -ma.mh.MaxWidthY2(bpn) - 80 - stringSize.Height
             ｇ.DrawString(文字, F1, b6, s4, s5)
             ｇ.ScaleTransform(1, -1)
         ElseIf jisyakubetu2 = 3 Then
@@ -190,14 +185,14 @@ Partial Public Class insatu
                 b6 = New SolidBrush(Drawing.Color.Black)
             End If
             P6.Width = 30
-            XY6(1) = ma.mh.MaxWidthX2(hosuu)
-            XY6(2) = ma.mh.MaxWidthY2(hosuu)
+            XY6(1) = ma.mh.MaxWidthX2(bpn)
+            XY6(2) = ma.mh.MaxWidthY2(bpn)
             ｇ.DrawEllipse(P6, XY6(1) - 50, XY6(2) - 50, 100, 100)
             ''文字
             ｇ.ScaleTransform(1, -1)
             Dim stringSize As SizeF = ｇ.MeasureString(文字, F1, 1000, sf)
-            s4 = ma.mh.MaxWidthX1(hosuu) + 80
-            s5 = -ma.mh.MaxWidthY1(hosuu) - 80 - stringSize.Height
+            s4 = ma.mh.MaxWidthX1(bpn) + 80
+            s5 = -ma.mh.MaxWidthY1(bpn) - 80 - stringSize.Height
             ｇ.DrawString(文字, F1, b6, s4, s5)
             ｇ.ScaleTransform(1, -1)
         ElseIf jisyakubetu2 = 4 Then
@@ -209,14 +204,14 @@ Partial Public Class insatu
                 b6 = New SolidBrush(Drawing.Color.Black)
             End If
             P6.Width = 30
-            XY6(1) = ma.mh.MaxWidthX2(hosuu)
-            XY6(2) = ma.mh.MaxWidthY2(hosuu)
+            XY6(1) = ma.mh.MaxWidthX2(bpn)
+            XY6(2) = ma.mh.MaxWidthY2(bpn)
             ｇ.DrawEllipse(P6, XY6(1) - 50, XY6(2) - 50, 100, 100)
             ''文字
             ｇ.ScaleTransform(1, -1)
             Dim stringSize As SizeF = ｇ.MeasureString(文字, F1, 1000, sf)
-            s4 = ma.mh.MaxWidthX1(hosuu) + 80
-            s5 = -ma.mh.MaxWidthY1(hosuu) + 80
+            s4 = ma.mh.MaxWidthX1(bpn) + 80
+            s5 = -ma.mh.MaxWidthY1(bpn) + 80
             ｇ.DrawString(文字, F1, b6, s4, s5)
             ｇ.ScaleTransform(1, -1)
         End If
@@ -227,7 +222,7 @@ Partial Public Class insatu
     ''' Draws dashed lines through the quarter points of the MaxWidth box in X and in Y, each with a
     ''' label. This happens only when Check壁率比 is on and Check14床面積 is off.
     ''' </summary>
-    Private Sub 壁長比率(ByVal ｇ As System.Drawing.Graphics)
+    Private Sub 図要素描画08(ByVal ｇ As System.Drawing.Graphics)
         Dim P6 As Pen = New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim b6 As SolidBrush = New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim XY6(4) As Single
@@ -238,7 +233,7 @@ Partial Public Class insatu
         Dim sf As StringFormat = New StringFormat()
 
         j3 = 800
-        If 出力率 = 1.4 Then j3 = Fix(j3 / 1.4)
+        If bto = 1.4 Then j3 = Fix(j3 / 1.4)
         If ma.mh.InsatuFont = ma.ml.Ό Then
             F1 = New Font(ma.ml.kty, j3, FontStyle.Regular)
         Else
@@ -248,18 +243,18 @@ Partial Public Class insatu
         If Check壁率比.Checked = True And Check14床面積.Checked = False Then
             ' A box with zero width or height has no quarter points, so nothing is drawn in either
             ' direction.
-            If ma.mh.MaxWidthX1(hosuu) = ma.mh.MaxWidthX2(hosuu) Then Exit Sub
-            If ma.mh.MaxWidthY1(hosuu) = ma.mh.MaxWidthY2(hosuu) Then Exit Sub
+            If ma.mh.MaxWidthX1(bpn) = ma.mh.MaxWidthX2(bpn) Then Exit Sub
+            If ma.mh.MaxWidthY1(bpn) = ma.mh.MaxWidthY2(bpn) Then Exit Sub
 
             ' h1 sits a quarter of the span in from the smaller edge and h2 a quarter in from the
             ' larger, so X1 and X2 may come in either order. Example: X1 = 0, X2 = 8000 gives h1 =
             ' 2000, h2 = 6000, and Fix drops any fraction.
-            If ma.mh.MaxWidthX1(hosuu) < ma.mh.MaxWidthX2(hosuu) Then
-                h1 = Fix((ma.mh.MaxWidthX2(hosuu) - ma.mh.MaxWidthX1(hosuu)) / 4 + ma.mh.MaxWidthX1(hosuu))
-                h2 = Fix(ma.mh.MaxWidthX2(hosuu) - (ma.mh.MaxWidthX2(hosuu) - ma.mh.MaxWidthX1(hosuu)) / 4)
+            If ma.mh.MaxWidthX1(bpn) < ma.mh.MaxWidthX2(bpn) Then
+                h1 = Fix((ma.mh.MaxWidthX2(bpn) - ma.mh.MaxWidthX1(bpn)) / 4 + ma.mh.MaxWidthX1(bpn))
+                h2 = Fix(ma.mh.MaxWidthX2(bpn) - (ma.mh.MaxWidthX2(bpn) - ma.mh.MaxWidthX1(bpn)) / 4)
             Else
-                h1 = Fix((ma.mh.MaxWidthX1(hosuu) - ma.mh.MaxWidthX2(hosuu)) / 4 + ma.mh.MaxWidthX2(hosuu))
-                h2 = Fix(ma.mh.MaxWidthX1(hosuu) - (ma.mh.MaxWidthX1(hosuu) - ma.mh.MaxWidthX2(hosuu)) / 4)
+                h1 = Fix((ma.mh.MaxWidthX1(bpn) - ma.mh.MaxWidthX2(bpn)) / 4 + ma.mh.MaxWidthX2(bpn))
+                h2 = Fix(ma.mh.MaxWidthX1(bpn) - (ma.mh.MaxWidthX1(bpn) - ma.mh.MaxWidthX2(bpn)) / 4)
             End If
             If Checkカラー印刷.Checked = True Then
                 P6 = New Pen(ColorTranslator.FromOle(RGB(105, 51, 0)))
@@ -300,12 +295,12 @@ Partial Public Class insatu
 
             ' h1 and h2 are form fields, and here they are overwritten with the Y quarter points
             ' after the X lines are drawn.
-            If ma.mh.MaxWidthY1(hosuu) < ma.mh.MaxWidthY2(hosuu) Then
-                h1 = Fix((ma.mh.MaxWidthY2(hosuu) - ma.mh.MaxWidthY1(hosuu)) / 4 + ma.mh.MaxWidthY1(hosuu))
-                h2 = Fix(ma.mh.MaxWidthY2(hosuu) - (ma.mh.MaxWidthY2(hosuu) - ma.mh.MaxWidthY1(hosuu)) / 4)
+            If ma.mh.MaxWidthY1(bpn) < ma.mh.MaxWidthY2(bpn) Then
+                h1 = Fix((ma.mh.MaxWidthY2(bpn) - ma.mh.MaxWidthY1(bpn)) / 4 + ma.mh.MaxWidthY1(bpn))
+                h2 = Fix(ma.mh.MaxWidthY2(bpn) - (ma.mh.MaxWidthY2(bpn) - ma.mh.MaxWidthY1(bpn)) / 4)
             Else
-                h1 = Fix((ma.mh.MaxWidthY1(hosuu) - ma.mh.MaxWidthY2(hosuu)) / 4 + ma.mh.MaxWidthY2(hosuu))
-                h2 = Fix(ma.mh.MaxWidthY1(hosuu) - (ma.mh.MaxWidthY1(hosuu) - ma.mh.MaxWidthY2(hosuu)) / 4)
+                h1 = Fix((ma.mh.MaxWidthY1(bpn) - ma.mh.MaxWidthY2(bpn)) / 4 + ma.mh.MaxWidthY2(bpn))
+                h2 = Fix(ma.mh.MaxWidthY1(bpn) - (ma.mh.MaxWidthY1(bpn) - ma.mh.MaxWidthY2(bpn)) / 4)
             End If
             If Checkカラー印刷.Checked = True Then
                 P6 = New Pen(ColorTranslator.FromOle(RGB(105, 51, 0)))

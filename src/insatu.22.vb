@@ -1,14 +1,13 @@
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 
-    Dim Allen As Integer
     Dim 状態_Yの値 As Object
     Dim 状態_X1の値 As Object
     Dim 状態_X2の値 As Object
     Dim DefPrintScale As Object
     Dim 壁申請Strings As String
 
-    Private Sub 柱軸組図(ByVal g As Graphics)
+    Private Sub 図要素描画16(ByVal g As Graphics)
         Dim Xdata() As Single
         Dim msngFs As Single
         Dim myFs As Font
@@ -29,9 +28,9 @@ Partial Public Class insatu
 
             For i = 1 To ma.mh.JusokuCount
 
-                ' Only rows with column 0 = 1, column 8 = Allen and column 9 = mInt are drawn, so
+                ' Only rows with column 0 = 1, column 8 = bpn and column 9 = mInt are drawn, so
                 ' group 0 is drawn before group 1.
-                If ma.mh.JusokuData(i, 0) = 1 + 基準階 And ma.mh.JusokuData(i, 8) = Allen And ma.mh.JusokuData(i, 9) = 基準階 * 2 + mInt Then '2ペアのデータ(柱一本にxy2ペア)、階指定の時は、指定階以外は表示しない
+                If ma.mh.JusokuData(i, 0) = 1 + 基準階 And ma.mh.JusokuData(i, 8) = bpn And ma.mh.JusokuData(i, 9) = 基準階 * 2 + mInt Then '2ペアのデータ(柱一本にxy2ペア)、階指定の時は、指定階以外は表示しない
                     If Checkカラー印刷.Checked Then
                         myPen = New System.Drawing.Pen(Brushes.Red)
                     Else
@@ -59,20 +58,20 @@ Partial Public Class insatu
         Else
             myFs = New Font(ma.ml.nri(), msngFs, FontStyle.Regular)
         End If
-        If ma.mh.MaxWidthX1(Allen) = ma.mh.MaxWidthX2(Allen) Then
+        If ma.mh.MaxWidthX1(bpn) = ma.mh.MaxWidthX2(bpn) Then
             ' When both maximum widths match, neither the dashed lines nor the area table is
             ' drawn.
             Exit Sub
         End If
         ' The lines go a quarter of the span in from each end, whichever width is larger; e.g.
         ' 1000 and 5000 give 2000 and 4000.
-        If (ma.mh.MaxWidthX1(Allen) < ma.mh.MaxWidthX2(Allen)) Then
+        If (ma.mh.MaxWidthX1(bpn) < ma.mh.MaxWidthX2(bpn)) Then
 
-            状態_X1の値 = Fix((ma.mh.MaxWidthX2(Allen) - ma.mh.MaxWidthX1(Allen)) / 4 + ma.mh.MaxWidthX1(Allen))
-            状態_X2の値 = Fix(ma.mh.MaxWidthX2(Allen) - (ma.mh.MaxWidthX2(Allen) - ma.mh.MaxWidthX1(Allen)) / 4)
+            状態_X1の値 = Fix((ma.mh.MaxWidthX2(bpn) - ma.mh.MaxWidthX1(bpn)) / 4 + ma.mh.MaxWidthX1(bpn))
+            状態_X2の値 = Fix(ma.mh.MaxWidthX2(bpn) - (ma.mh.MaxWidthX2(bpn) - ma.mh.MaxWidthX1(bpn)) / 4)
         Else
-            状態_X1の値 = Fix((ma.mh.MaxWidthX1(Allen) - ma.mh.MaxWidthX2(Allen)) / 4 + ma.mh.MaxWidthX2(Allen))
-            状態_X2の値 = Fix(ma.mh.MaxWidthX1(Allen) - (ma.mh.MaxWidthX1(Allen) - ma.mh.MaxWidthX2(Allen)) / 4)
+            状態_X1の値 = Fix((ma.mh.MaxWidthX1(bpn) - ma.mh.MaxWidthX2(bpn)) / 4 + ma.mh.MaxWidthX2(bpn))
+            状態_X2の値 = Fix(ma.mh.MaxWidthX1(bpn) - (ma.mh.MaxWidthX1(bpn) - ma.mh.MaxWidthX2(bpn)) / 4)
 
         End If
         If Checkカラー印刷.Checked = True Then
@@ -161,7 +160,7 @@ Partial Public Class insatu
         y1 = 状態_Yの値 + 2200 - sz.Height / 2
         g.DrawString(壁申請Strings, myFs, myBr, x1, y1)
 
-        壁申請Strings = Format(ma.mh.MaxTakakuMenseki(Allen, 0), ma.ml.kfa())
+        壁申請Strings = Format(ma.mh.MaxTakakuMenseki(bpn, 0), ma.ml.kfa())
         壁申請Strings = Space(10 - Len(壁申請Strings)) + 壁申請Strings
         ' The value was left-padded to ten characters, and a longer value makes Space raise an
         ' error.
@@ -177,7 +176,7 @@ Partial Public Class insatu
         y1 = 状態_Yの値 + 3000 - sz.Height / 2
         g.DrawString(壁申請Strings, myFs, myBr, x1, y1)
 
-        壁申請Strings = Format(ma.mh.MaxTakakuMenseki(Allen, 1), ma.ml.kfa())
+        壁申請Strings = Format(ma.mh.MaxTakakuMenseki(bpn, 1), ma.ml.kfa())
         壁申請Strings = Space(10 - Len(壁申請Strings)) + 壁申請Strings
         sz = g.MeasureString(壁申請Strings, myFs, 2000, sf)
         x1 = 1700 - sz.Width

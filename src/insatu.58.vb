@@ -10,7 +10,7 @@ Partial Public Class insatu
     ''' box. Every position depends on mh.PLeft and mh.PTop, which are set first, and on the running
     ''' bqx.
     ''' </summary>
-    Private Sub L1Sub(ByVal aa As Graphics)
+    Private Sub 胴差通し柱描画(ByVal aa As Graphics)
 
         Dim pn As Pen
         Dim SB As SolidBrush

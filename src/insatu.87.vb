@@ -11,7 +11,7 @@ Partial Public Class insatu
     ''' for 1, or wall lengths in one column for 2. Kosu and Kaidate choose which rows and fields
     ''' appear.
     ''' </summary>
-    Private Sub 仕様表(ByVal g As System.Drawing.Graphics)
+    Private Sub 設計概要本文描画(ByVal g As System.Drawing.Graphics)
 
         Dim kp As New System.Drawing.Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim LineY As Single
