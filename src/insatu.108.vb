@@ -156,9 +156,9 @@ NOZU:
         Call 図要素描画06(e.Graphics)
         Call 図要素描画07(e.Graphics)
         Call 図要素描画08(e.Graphics)
-        Call pKAKU11(e.Graphics)
-        Call pKAKU15(e.Graphics)
-        Call pKAKU12(e.Graphics)
+        Call 図要素描画09(e.Graphics)
+        Call 図要素描画10(e.Graphics)
+        Call 図要素描画11(e.Graphics)
         Call 図要素描画12(e.Graphics)
         ' bpn counts floors. With Kaidate = 2, the page drawn at bpn = 3 ends the set, and bpn
         ' goes back to 1 for the next set.
@@ -206,8 +206,8 @@ NOZU:
         Call 図要素描画02(e.Graphics)
         Call 図要素描画05(e.Graphics)
         Call 図要素描画06(e.Graphics)
-        Call pKAKU11(e.Graphics)
-        Call pKAKU15(e.Graphics)
+        Call 図要素描画09(e.Graphics)
+        Call 図要素描画10(e.Graphics)
         Call 図要素描画12(e.Graphics)
 
         bta = False
@@ -261,9 +261,9 @@ NOZU:
         Call 図要素描画17(e.Graphics)
         Call 図要素描画02(e.Graphics)
         Call 金物記号描画(e.Graphics)
-        Call pKAKU11(e.Graphics)
-        Call pKAKU15(e.Graphics)
-        Call pKAKU12(e.Graphics)
+        Call 図要素描画09(e.Graphics)
+        Call 図要素描画10(e.Graphics)
+        Call 図要素描画11(e.Graphics)
         Call 図要素描画12(e.Graphics)
         If bpn = Kaidate + 1 Then
             bph = 100 : bpk = 1 : bpl = 100 : bpn = 100 : brj = 100 : YukaKukakuHoko = 100 : bpj = 100 : btg = 1

@@ -3,16 +3,15 @@ Partial Public Class insatu
     Private brotak As Single
     Private myhyoji As Boolean
     Private situmei_hyoji As Single
-    Private CrntNum4 As Object
 
     ''' <summary>
-    ''' Draws every area of the floor selected by CrntNum4 onto aa in four passes: axis-aligned
+    ''' Draws every area of the floor selected by bpn onto aa in four passes: axis-aligned
     ''' rectangles, four-point areas, triangles, then multi-sided areas of up to 30 points. Each
     ''' area is blanked white, optionally hatched, outlined, then labelled. Later areas and later
     ''' passes therefore cover earlier ones where they overlap. Rows of ma.mh.CadData are numbered 1
     ''' to LineCount; columns 1 to 4 hold a line's two end points and column 5 its area text.
     ''' </summary>
-    Private Sub d(ByVal aa As Graphics)
+    Private Sub 図要素描画17(ByVal aa As Graphics)
         Dim xx, yy As Single
         Dim hyozi As String
         Dim tenzure4(4) As Object
@@ -44,9 +43,9 @@ Partial Public Class insatu
                 j = 0
                 For k = 1 To ma.mh.LineCount
                     ' A line belongs to group i on the current floor when column 9 is i and column
-                    ' 8 is CrntNum4. Kind 2 with column 11 zero marks an axis-aligned rectangle.
+                    ' 8 is bpn. Kind 2 with column 11 zero marks an axis-aligned rectangle.
                     ' Every group rescans all LineCount rows, so the cost is groups times lines.
-                    If ma.mh.CadData(k, 9) = i And ma.mh.CadData(k, 8) = CrntNum4 And ma.mh.CadData(k, 0) = 2 And ma.mh.CadData(k, 11) = 0 Then
+                    If ma.mh.CadData(k, 9) = i And ma.mh.CadData(k, 8) = bpn And ma.mh.CadData(k, 0) = 2 And ma.mh.CadData(k, 11) = 0 Then
                         j = j + 1
                         If j = 1 Then
                             ' Each end point pair is ordered so that wxx1 and wyy1 hold the
@@ -178,7 +177,7 @@ Partial Public Class insatu
             For i = 1 To ma.mh.Kaku4Count
                 j = 0
                 For k = 1 To ma.mh.LineCount
-                    If ma.mh.CadData(k, 9) = i And ma.mh.CadData(k, 8) = CrntNum4 And ma.mh.CadData(k, 0) = 2 And ma.mh.CadData(k, 11) <> 0 Then
+                    If ma.mh.CadData(k, 9) = i And ma.mh.CadData(k, 8) = bpn And ma.mh.CadData(k, 0) = 2 And ma.mh.CadData(k, 11) <> 0 Then
                         j = j + 1
                         If j = 1 Then
                             ' Each line supplies its start point (columns 1 and 2) as one vertex,
@@ -285,7 +284,7 @@ Partial Public Class insatu
             For i = 1 To ma.mh.Kaku3Count
                 j = 0
                 For k = 1 To ma.mh.LineCount
-                    If ma.mh.CadData(k, 9) = i And ma.mh.CadData(k, 8) = CrntNum4 And ma.mh.CadData(k, 0) = 5 Then
+                    If ma.mh.CadData(k, 9) = i And ma.mh.CadData(k, 8) = bpn And ma.mh.CadData(k, 0) = 5 Then
                         j = j + 1
                         If j = 1 Then
                             ' The first start point is also stored in slot 3 to close the ring.
@@ -380,7 +379,7 @@ Partial Public Class insatu
             For i = 1 To ma.mh.TakakuYukaCount
                 j = 0
                 For k = 1 To ma.mh.LineCount
-                    If ma.mh.CadData(k, 9) = i And ma.mh.CadData(k, 8) = CrntNum4 And ma.mh.CadData(k, 0) = 500 Then
+                    If ma.mh.CadData(k, 9) = i And ma.mh.CadData(k, 8) = bpn And ma.mh.CadData(k, 0) = 500 Then
                         j = j + 1
                         ' A multi-sided area has room for only 30 vertices in kaiten4. The 31st
                         ' matching line jumps to 100, the end of the area loop, so an area with

@@ -256,7 +256,7 @@ Partial Public Class insatu
         End If
     End Sub
 
-    Private Sub Line211(ByVal g As System.Drawing.Graphics)
+    Private Sub 図要素描画09(ByVal g As System.Drawing.Graphics)
         Dim txy(4) As Single
         Dim i As Integer
         Dim p As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
@@ -264,7 +264,7 @@ Partial Public Class insatu
             ' Type-11 lines on this page are overdrawn with a solid white pen. At width 50 it is
             ' wider than the width-30 outlines, so crossing borders are also covered where it
             ' passes.
-            If CadData(i, 8) = insatusu And CadData(i, 0) = 11 Then
+            If CadData(i, 8) = bpn And CadData(i, 0) = 11 Then
                 txy(1) = Val(CadData(i, 1))
                 txy(2) = Val(CadData(i, 2))
                 txy(3) = Val(CadData(i, 3))

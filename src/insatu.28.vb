@@ -9,7 +9,7 @@ Partial Class insatu
     ''' nothing. Besides drawing, it writes the rectangle bounds, SitumeiHyoji, btv, and columns 7
     ''' and 10 of three-corner lines back to shared state.
     ''' </summary>
-    Private Sub o(ByVal g As System.Drawing.Graphics)
+    Private Sub 図要素描画20(ByVal g As System.Drawing.Graphics)
         ' d holds outline vertices at rows 1 to 30, with x in column 1 and y in column 2. Row 0
         ' and columns 0, 3 and 4 are never written. It is not cleared between groups, but only the
         ' first wCD rows are read for a group.

@@ -162,7 +162,7 @@ Partial Public Class insatu
     ''' a white (hollow-looking) fill and 4–7 a black fill. Codes 0/4, 1/5, 2/6 and 3/7 point the
     ''' base toward +Y, +X, −Y and −X. Other codes draw nothing.
     ''' </summary>
-    Private Sub 断面リブ表示_Print(ByVal cg As Graphics)
+    Private Sub 図要素描画11(ByVal cg As Graphics)
 
         Dim myPen2 As New Pen(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim brsh3 As New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))
@@ -177,7 +177,7 @@ Partial Public Class insatu
         If mh.DanperUMUchk = False Then Exit Sub
         If mh.LineCount = 0 Then Exit Sub
         For i = 1 To mh.LineCount
-            If mh.CadData(i, 8) = DanmenNo And mh.CadData(i, 0) = 200 Then
+            If mh.CadData(i, 8) = bpn And mh.CadData(i, 0) = 200 Then
                 If mh.CadData(i, 10) = 0 Or mh.CadData(i, 10) = 4 Then
                     If mh.CadData(i, 10) = 0 Then
                         brsh3 = New SolidBrush(Color.White)

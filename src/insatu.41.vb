@@ -2,16 +2,14 @@ Partial Public Class insatu
     Inherits System.Windows.Forms.Form
     Private i1 As String
     Private bBunbu As Boolean
-    Private PBj As Integer
-    Private PBi As Integer
 
     ''' <summary>
-    ''' Draws the wall-quantity summary for floor PBi and direction PBj (1 or 2) onto ｺｳ, starting
+    ''' Draws the wall-quantity summary for floor bpn and direction bpk (1 or 2) onto ｺｳ, starting
     ''' below mh.PTop and moving the shared cursor PMEi down as it goes. Horizontal positions are
-    ''' offsets from mh.PLeft on a table 182 units wide, and rows are 3 units apart. On return PBj
+    ''' offsets from mh.PLeft on a table 182 units wide, and rows are 3 units apart. On return bpk
     ''' may have been changed to 2, and PMEi sits just below the frame.
     ''' </summary>
-    Private Sub 壁量集計ç(ByVal ｺｳ As Graphics)
+    Private Sub 壁量計算Y描画(ByVal ｺｳ As Graphics)
 
         Dim p0 As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim PMEi As Single
@@ -60,12 +58,12 @@ Partial Public Class insatu
 
         ' The title depends on floor and direction, and floor 3 appears only here. Any other
         ' combination leaves the previous i1 text as the title.
-        If PBi = 1 And PBj = 1 Then i1 = ml.sqn()
-        If PBi = 1 And PBj = 2 Then i1 = ml.sqo()
-        If PBi = 2 And PBj = 1 Then i1 = ml.sqp()
-        If PBi = 2 And PBj = 2 Then i1 = ml.sqq()
-        If PBi = 3 And PBj = 1 Then i1 = ml.Πµ()
-        If PBi = 3 And PBj = 2 Then i1 = ml.sqr()
+        If bpn = 1 And bpk = 1 Then i1 = ml.sqn()
+        If bpn = 1 And bpk = 2 Then i1 = ml.sqo()
+        If bpn = 2 And bpk = 1 Then i1 = ml.sqp()
+        If bpn = 2 And bpk = 2 Then i1 = ml.sqq()
+        If bpn = 3 And bpk = 1 Then i1 = ml.Πµ()
+        If bpn = 3 And bpk = 2 Then i1 = ml.sqr()
         S1 = ｺｳ.MeasureString(i1, PFont, 1000, Moji)
         ' Centres the title in a band 180 units wide from the left margin.
         PMEa = mh.PLeft + ((180 - S1.Width) / 2)
@@ -84,7 +82,7 @@ Partial Public Class insatu
         p0.Width = 0.1
         PMEi = PMEi + 3
 
-        If PBj = 1 Then
+        If bpk = 1 Then
             i1 = ml.kfx()
         Else
             i1 = ml.kfw()
@@ -123,7 +121,7 @@ Partial Public Class insatu
             PMEb = PMEi - S1.Height / 2
             ｺｳ.DrawString(i1, PFont, Brushes.Black, PMEa, PMEb)
 
-            If PBj = 1 Then
+            If bpk = 1 Then
                 i1 = ml.sqt()
             Else
                 i1 = ml.squ()
@@ -134,7 +132,7 @@ Partial Public Class insatu
             PMEb = PMEi - S1.Height / 2
             ｺｳ.DrawString(i1, PFont, Brushes.Black, PMEa, PMEb)
 
-            If PBj = 1 Then
+            If bpk = 1 Then
                 i1 = ml.lvb()
             Else
                 i1 = ml.luw()
@@ -145,7 +143,7 @@ Partial Public Class insatu
             PMEb = PMEi - S1.Height / 2
             ｺｳ.DrawString(i1, PFont, Brushes.Black, PMEa, PMEb)
 
-            If PBj = 1 Then
+            If bpk = 1 Then
                 i1 = ml.sqt()
             Else
                 i1 = ml.squ()
@@ -211,7 +209,7 @@ Partial Public Class insatu
         ｺｳ.DrawString(i1, PFont, Brushes.Black, PMEa, PMEb)
 
         If Check偏心率.Checked Then
-            If PBj = 1 Then
+            If bpk = 1 Then
                 i1 = ml.Πº()
             Else
                 i1 = ml.sqv()
@@ -221,7 +219,7 @@ Partial Public Class insatu
             PMEb = PMEi - S1.Height / 2
             ｺｳ.DrawString(i1, PFont, Brushes.Black, PMEa, PMEb)
 
-            If PBj = 1 Then
+            If bpk = 1 Then
                 i1 = ml.sqw()
             Else
                 i1 = ml.sqx()
@@ -242,7 +240,7 @@ Partial Public Class insatu
         ' Moves the cursor back 1.5, so that row X, drawn at PMEi + X * 3, starts 1.5 below the
         ' header rule.
         PMEi = PMEi - 1.5
-        If PBj = 1 Then
+        If bpk = 1 Then
 
             ' The note flags are reset for each direction, so the notes reflect only the rows of
             ' this table.
@@ -250,10 +248,10 @@ Partial Public Class insatu
             Kasidori_flg = 0
             Kasidori_Ctrl = 0
 
-            For X = 1 To mh.KabeMaisuDataX(PBi)
+            For X = 1 To mh.KabeMaisuDataX(bpn)
 
-                If PBi = 1 Then i1 = Format(mh.KabeSyuturyokuData1X(X, 0) / 1000, ml.lmt())
-                If PBi = 2 Then i1 = Format(mh.KabeSyuturyokuData2X(X, 0) / 1000, ml.lmt())
+                If bpn = 1 Then i1 = Format(mh.KabeSyuturyokuData1X(X, 0) / 1000, ml.lmt())
+                If bpn = 2 Then i1 = Format(mh.KabeSyuturyokuData2X(X, 0) / 1000, ml.lmt())
 
                 ' The width is measured on the padded string, so the right end of the text still
                 ' lands on the column edge at 17.
@@ -264,8 +262,8 @@ Partial Public Class insatu
                 PMEb = PMEi + (X * 3)
                 ｺｳ.DrawString(i1, PFont, Brushes.Black, PMEa, PMEb)
 
-                If PBi = 1 Then i1 = Format(mh.KabeSyuturyokuData1X(X, 1), ml.kfa())
-                If PBi = 2 Then i1 = Format(mh.KabeSyuturyokuData2X(X, 1), ml.kfa())
+                If bpn = 1 Then i1 = Format(mh.KabeSyuturyokuData1X(X, 1), ml.kfa())
+                If bpn = 2 Then i1 = Format(mh.KabeSyuturyokuData2X(X, 1), ml.kfa())
 
 
                 ' A multiplier above 5 is prefixed with a marker and sets PVl0, which later prints
@@ -283,7 +281,7 @@ Partial Public Class insatu
                 ' values equal at the printed precision stay unbracketed.
                 Cut = 0
 
-                If PBi = 1 Then
+                If bpn = 1 Then
                     If ((mh.TokusyuKabeHkeisanChk = True And Val(mh.KabeSyuturyokuData1X(X, 11)) > 5) Or Val(mh.KabeSyuturyokuData1X(X, 11)) > Val(mh.KabeSyuturyokuData1X(X, 1))) Then
                         Moji1 = Format(mh.KabeSyuturyokuData1X(X, 1), ml.kfa())
                         Moji2 = Format(mh.KabeSyuturyokuData1X(X, 11), ml.kfa())
@@ -294,7 +292,7 @@ Partial Public Class insatu
                     End If
                 End If
 
-                If PBi = 2 Then
+                If bpn = 2 Then
                     If ((mh.TokusyuKabeHkeisanChk = True And Val(mh.KabeSyuturyokuData2X(X, 11)) > 5) Or Val(mh.KabeSyuturyokuData2X(X, 11)) > Val(mh.KabeSyuturyokuData2X(X, 1))) Then
                         Moji1 = Format(mh.KabeSyuturyokuData2X(X, 1), ml.kfa())
                         Moji2 = Format(mh.KabeSyuturyokuData2X(X, 11), ml.kfa())
@@ -306,10 +304,10 @@ Partial Public Class insatu
                 End If
 
                 If Cut > 0 Then
-                    If PBi = 1 Then
+                    If bpn = 1 Then
                         i1 = i1 & ml.lpv() & Format(mh.KabeSyuturyokuData1X(X, 11), ml.kfa()) & ml.lpw()
                     End If
-                    If PBi = 2 Then
+                    If bpn = 2 Then
                         i1 = i1 & ml.lpv() & Format(mh.KabeSyuturyokuData2X(X, 11), ml.kfa()) & ml.lpw()
                     End If
                 End If
@@ -321,8 +319,8 @@ Partial Public Class insatu
                 PMEb = PMEi + (X * 3)
                 ｺｳ.DrawString(i1, PFont, Brushes.Black, PMEa, PMEb)
 
-                If PBi = 1 Then i1 = Format(mh.KabeSyuturyokuData1X(X, 14), ml.kfa())
-                If PBi = 2 Then i1 = Format(mh.KabeSyuturyokuData2X(X, 14), ml.kfa())
+                If bpn = 1 Then i1 = Format(mh.KabeSyuturyokuData1X(X, 14), ml.kfa())
+                If bpn = 2 Then i1 = Format(mh.KabeSyuturyokuData2X(X, 14), ml.kfa())
 
                 ' A column 14 value above 3.2 is drawn again in 6-point text, starting at the
                 ' column's right edge, and it sets Kasidori_Ctrl, which shifts the notes under the
@@ -341,7 +339,7 @@ Partial Public Class insatu
                     PFont = New Font(mh.InsatuFont, PF9, FontStyle.Regular)
                 End If
 
-                If PBi = 1 Then
+                If bpn = 1 Then
                     ' When column 7 holds 7, fixed text is printed instead of column 2 divided by
                     ' 10. Otherwise, for example, 125 becomes 12.5 before formatting.
                     If mh.KabeSyuturyokuData1X(X, 7) = 7 Then
@@ -351,7 +349,7 @@ Partial Public Class insatu
                     End If
                 End If
 
-                If PBi = 2 Then
+                If bpn = 2 Then
                     If mh.KabeSyuturyokuData2X(X, 7) = 7 Then
                         i1 = ml.Μр()
                     Else
@@ -370,7 +368,7 @@ Partial Public Class insatu
 
                 ' When column 17 is 1, a small 6-point mark is added just right of the column. The
                 ' performance rows use column 9 for the same mark.
-                If (PBi = 1 And mh.KabeSyuturyokuData1X(X, 17) = 1) OrElse (PBi = 2 And mh.KabeSyuturyokuData2X(X, 17) = 1) Then
+                If (bpn = 1 And mh.KabeSyuturyokuData1X(X, 17) = 1) OrElse (bpn = 2 And mh.KabeSyuturyokuData2X(X, 17) = 1) Then
                     PF9 = 6
                     PFont = New Font(mh.InsatuFont, PF9, FontStyle.Regular)
 
@@ -384,8 +382,8 @@ Partial Public Class insatu
                 End If
 
 
-                If PBi = 1 Then i1 = Format(mh.KabeSyuturyokuData1X(X, 3), ml.kfa())
-                If PBi = 2 Then i1 = Format(mh.KabeSyuturyokuData2X(X, 3), ml.kfa())
+                If bpn = 1 Then i1 = Format(mh.KabeSyuturyokuData1X(X, 3), ml.kfa())
+                If bpn = 2 Then i1 = Format(mh.KabeSyuturyokuData2X(X, 3), ml.kfa())
 
                 If Len(i1) < 10 Then i1 = Space(10 - Len(i1)) & i1
 
@@ -399,7 +397,7 @@ Partial Public Class insatu
                     Moji3 = ""
                     Cut = 0
 
-                    If PBi = 1 Then
+                    If bpn = 1 Then
                         If ((mh.TokusyuKabeHkeisanChk = True And Val(mh.KabeSyuturyokuData1X(X, 11)) > 5) Or Val(mh.KabeSyuturyokuData1X(X, 11)) > Val(mh.KabeSyuturyokuData1X(X, 1))) Then
                             Moji1 = Format(mh.KabeSyuturyokuData1X(X, 1), ml.kfa())
                             Moji2 = Format(mh.KabeSyuturyokuData1X(X, 11), ml.kfa())
@@ -415,7 +413,7 @@ Partial Public Class insatu
                         i1 = Format(mh.KabeSyuturyokuData1X(X, 16), ml.kfa())
                     End If
 
-                    If PBi = 2 Then
+                    If bpn = 2 Then
                         If ((mh.TokusyuKabeHkeisanChk = True And Val(mh.KabeSyuturyokuData2X(X, 11)) > 5) Or Val(mh.KabeSyuturyokuData2X(X, 11)) > Val(mh.KabeSyuturyokuData2X(X, 1))) Then
                             Moji1 = Format(mh.KabeSyuturyokuData2X(X, 1), ml.kfa())
                             Moji2 = Format(mh.KabeSyuturyokuData2X(X, 11), ml.kfa())
@@ -466,8 +464,8 @@ Partial Public Class insatu
                     i1 = i1 & ml.lme() & Moji3
                     ｺｳ.DrawString(i1, PFont, Brushes.Black, PMEa, PMEb)
 
-                    If PBi = 1 Then i1 = Format(mh.KabeSyuturyokuData1X(X, 4), ml.lmt())
-                    If PBi = 2 Then i1 = Format(mh.KabeSyuturyokuData2X(X, 4), ml.lmt())
+                    If bpn = 1 Then i1 = Format(mh.KabeSyuturyokuData1X(X, 4), ml.lmt())
+                    If bpn = 2 Then i1 = Format(mh.KabeSyuturyokuData2X(X, 4), ml.lmt())
 
                     If Len(i1) < 15 Then i1 = Space(15 - Len(i1)) & i1
 
@@ -480,8 +478,8 @@ Partial Public Class insatu
                     ' Column 5 is shown divided by 1000 and column 6 by 1000000; for example,
                     ' 2500000 in column 6 becomes 2.5 before formatting. The totals use the same
                     ' divisors.
-                    If PBi = 1 Then i1 = Format(mh.KabeSyuturyokuData1X(X, 5) / 1000, ml.lmt())
-                    If PBi = 2 Then i1 = Format(mh.KabeSyuturyokuData2X(X, 5) / 1000, ml.lmt())
+                    If bpn = 1 Then i1 = Format(mh.KabeSyuturyokuData1X(X, 5) / 1000, ml.lmt())
+                    If bpn = 2 Then i1 = Format(mh.KabeSyuturyokuData2X(X, 5) / 1000, ml.lmt())
 
                     If Len(i1) < 10 Then i1 = Space(10 - Len(i1)) & i1
 
@@ -490,8 +488,8 @@ Partial Public Class insatu
                     PMEb = PMEi + (X * 3)
                     ｺｳ.DrawString(i1, PFont, Brushes.Black, PMEa, PMEb)
 
-                    If PBi = 1 Then i1 = Format(mh.KabeSyuturyokuData1X(X, 6) / 1000000, ml.lmt())
-                    If PBi = 2 Then i1 = Format(mh.KabeSyuturyokuData2X(X, 6) / 1000000, ml.lmt())
+                    If bpn = 1 Then i1 = Format(mh.KabeSyuturyokuData1X(X, 6) / 1000000, ml.lmt())
+                    If bpn = 2 Then i1 = Format(mh.KabeSyuturyokuData2X(X, 6) / 1000000, ml.lmt())
 
                     If Len(i1) < 15 Then i1 = Space(15 - Len(i1)) & i1
 
@@ -522,16 +520,16 @@ Partial Public Class insatu
             PMEi = PMEi + (X - 1) * 3
 
             ' With no performance rows, one empty row height is added instead before the totals.
-            If mh.Seino_KabeMaisuDataX(PBi) = 0 Then
+            If mh.Seino_KabeMaisuDataX(bpn) = 0 Then
 
                 PMEi = PMEi + 3
 
             Else
 
-                For X = 1 To mh.Seino_KabeMaisuDataX(PBi)
+                For X = 1 To mh.Seino_KabeMaisuDataX(bpn)
 
-                    If PBi = 1 Then i1 = Format(mh.Seino_KabeSyuturyokuData1X(X, 0) / 1000, ml.lmt())
-                    If PBi = 2 Then i1 = Format(mh.Seino_KabeSyuturyokuData2X(X, 0) / 1000, ml.lmt())
+                    If bpn = 1 Then i1 = Format(mh.Seino_KabeSyuturyokuData1X(X, 0) / 1000, ml.lmt())
+                    If bpn = 2 Then i1 = Format(mh.Seino_KabeSyuturyokuData2X(X, 0) / 1000, ml.lmt())
 
                     ' This pad is unconditional, so the formatted value must be at most 10
                     ' characters or Space receives a negative count.
@@ -544,8 +542,8 @@ Partial Public Class insatu
                     PMEb = PMEi + (X * 3)
                     ｺｳ.DrawString(i1, PFont, Brushes.Black, PMEa, PMEb)
 
-                    If PBi = 1 Then i1 = Format(mh.Seino_KabeSyuturyokuData1X(X, 1), ml.kfa())
-                    If PBi = 2 Then i1 = Format(mh.Seino_KabeSyuturyokuData2X(X, 1), ml.kfa())
+                    If bpn = 1 Then i1 = Format(mh.Seino_KabeSyuturyokuData1X(X, 1), ml.kfa())
+                    If bpn = 2 Then i1 = Format(mh.Seino_KabeSyuturyokuData2X(X, 1), ml.kfa())
 
                     i1 = Space(10 - Len(i1)) & i1
 
@@ -554,8 +552,8 @@ Partial Public Class insatu
                     PMEb = PMEi + (X * 3)
                     ｺｳ.DrawString(i1, PFont, Brushes.Black, PMEa, PMEb)
 
-                    If PBi = 1 Then i1 = Format(mh.Seino_KabeSyuturyokuData1X(X, 2) / 10, ml.kfa())
-                    If PBi = 2 Then i1 = Format(mh.Seino_KabeSyuturyokuData2X(X, 2) / 10, ml.kfa())
+                    If bpn = 1 Then i1 = Format(mh.Seino_KabeSyuturyokuData1X(X, 2) / 10, ml.kfa())
+                    If bpn = 2 Then i1 = Format(mh.Seino_KabeSyuturyokuData2X(X, 2) / 10, ml.kfa())
 
                     i1 = Space(10 - Len(i1)) & i1
 
@@ -564,7 +562,7 @@ Partial Public Class insatu
                     PMEb = PMEi + (X * 3)
                     ｺｳ.DrawString(i1, PFont, Brushes.Black, PMEa, PMEb)
 
-                    If (PBi = 1 And mh.Seino_KabeSyuturyokuData1X(X, 9) = 1) OrElse (PBi = 2 And mh.Seino_KabeSyuturyokuData2X(X, 9) = 1) Then
+                    If (bpn = 1 And mh.Seino_KabeSyuturyokuData1X(X, 9) = 1) OrElse (bpn = 2 And mh.Seino_KabeSyuturyokuData2X(X, 9) = 1) Then
 
                         PF9 = 6
                         PFont = New Font(mh.InsatuFont, PF9, FontStyle.Regular)
@@ -578,8 +576,8 @@ Partial Public Class insatu
 
                     End If
 
-                    If PBi = 1 Then i1 = Format(mh.Seino_KabeSyuturyokuData1X(X, 3), ml.kfa())
-                    If PBi = 2 Then i1 = Format(mh.Seino_KabeSyuturyokuData2X(X, 3), ml.kfa())
+                    If bpn = 1 Then i1 = Format(mh.Seino_KabeSyuturyokuData1X(X, 3), ml.kfa())
+                    If bpn = 2 Then i1 = Format(mh.Seino_KabeSyuturyokuData2X(X, 3), ml.kfa())
 
                     i1 = Space(10 - Len(i1)) & i1
 
@@ -588,8 +586,8 @@ Partial Public Class insatu
                     PMEb = PMEi + (X * 3)
                     ｺｳ.DrawString(i1, PFont, Brushes.Black, PMEa, PMEb)
 
-                    If PBi = 1 Then i1 = mh.Seino_KabeSyuturyokuData1X(X, 4)
-                    If PBi = 2 Then i1 = mh.Seino_KabeSyuturyokuData2X(X, 4)
+                    If bpn = 1 Then i1 = mh.Seino_KabeSyuturyokuData1X(X, 4)
+                    If bpn = 2 Then i1 = mh.Seino_KabeSyuturyokuData2X(X, 4)
 
                     ' i1 is not local, and it is drawn only after Seino_Kabe_Senhen_View returns,
                     ' so whatever that call leaves in i1 is what prints. Keep the call between the
@@ -614,16 +612,16 @@ Partial Public Class insatu
 
             End If
 
-        ElseIf PBj = 2 Then
+        ElseIf bpk = 2 Then
 
             PVl0 = 0
             Kasidori_flg = 0
             Kasidori_Ctrl = 0
 
-            For X = 1 To mh.KabeMaisuDataY(PBi)
+            For X = 1 To mh.KabeMaisuDataY(bpn)
 
-                If PBi = 1 Then i1 = Format(mh.KabeSyuturyokuData1Y(X, 0) / 1000, ml.lmt())
-                If PBi = 2 Then i1 = Format(mh.KabeSyuturyokuData2Y(X, 0) / 1000, ml.lmt())
+                If bpn = 1 Then i1 = Format(mh.KabeSyuturyokuData1Y(X, 0) / 1000, ml.lmt())
+                If bpn = 2 Then i1 = Format(mh.KabeSyuturyokuData2Y(X, 0) / 1000, ml.lmt())
 
                 If Len(i1) < 10 Then i1 = Space(10 - Len(i1)) & i1
 
@@ -632,8 +630,8 @@ Partial Public Class insatu
                 PMEb = PMEi + (X * 3)
                 ｺｳ.DrawString(i1, PFont, Brushes.Black, PMEa, PMEb)
 
-                If PBi = 1 Then i1 = Format(mh.KabeSyuturyokuData1Y(X, 1), ml.kfa())
-                If PBi = 2 Then i1 = Format(mh.KabeSyuturyokuData2Y(X, 1), ml.kfa())
+                If bpn = 1 Then i1 = Format(mh.KabeSyuturyokuData1Y(X, 1), ml.kfa())
+                If bpn = 2 Then i1 = Format(mh.KabeSyuturyokuData2Y(X, 1), ml.kfa())
 
                 If Val(i1) > 5 Then
                     PVl0 = 1
@@ -642,7 +640,7 @@ Partial Public Class insatu
 
                 Cut = 0
 
-                If PBi = 1 Then
+                If bpn = 1 Then
                     If ((mh.TokusyuKabeHkeisanChk = True And Val(mh.KabeSyuturyokuData1Y(X, 11)) > 5) Or Val(mh.KabeSyuturyokuData1Y(X, 11)) > Val(mh.KabeSyuturyokuData1Y(X, 1))) Then
                         Moji1 = Format(mh.KabeSyuturyokuData1Y(X, 1), ml.kfa())
                         Moji2 = Format(mh.KabeSyuturyokuData1Y(X, 11), ml.kfa())
@@ -653,7 +651,7 @@ Partial Public Class insatu
                     End If
                 End If
 
-                If PBi = 2 Then
+                If bpn = 2 Then
                     If ((mh.TokusyuKabeHkeisanChk = True And Val(mh.KabeSyuturyokuData2Y(X, 11)) > 5) Or Val(mh.KabeSyuturyokuData2Y(X, 11)) > Val(mh.KabeSyuturyokuData2Y(X, 1))) Then
                         Moji1 = Format(mh.KabeSyuturyokuData2Y(X, 1), ml.kfa())
                         Moji2 = Format(mh.KabeSyuturyokuData2Y(X, 11), ml.kfa())
@@ -665,10 +663,10 @@ Partial Public Class insatu
                 End If
 
                 If Cut > 0 Then
-                    If PBi = 1 Then
+                    If bpn = 1 Then
                         i1 = i1 & ml.lpv() & Format(mh.KabeSyuturyokuData1Y(X, 11), ml.kfa()) & ml.lpw()
                     End If
-                    If PBi = 2 Then
+                    If bpn = 2 Then
                         i1 = i1 & ml.lpv() & Format(mh.KabeSyuturyokuData2Y(X, 11), ml.kfa()) & ml.lpw()
                     End If
                 End If
@@ -680,8 +678,8 @@ Partial Public Class insatu
                 PMEb = PMEi + (X * 3)
                 ｺｳ.DrawString(i1, PFont, Brushes.Black, PMEa, PMEb)
 
-                If PBi = 1 Then i1 = Format(mh.KabeSyuturyokuData1Y(X, 14), ml.kfa())
-                If PBi = 2 Then i1 = Format(mh.KabeSyuturyokuData2Y(X, 14), ml.kfa())
+                If bpn = 1 Then i1 = Format(mh.KabeSyuturyokuData1Y(X, 14), ml.kfa())
+                If bpn = 2 Then i1 = Format(mh.KabeSyuturyokuData2Y(X, 14), ml.kfa())
 
                 If Val(i1) > 3.2 Then
                     Kasidori_Ctrl = 1
@@ -696,7 +694,7 @@ Partial Public Class insatu
                     PFont = New Font(mh.InsatuFont, PF9, FontStyle.Regular)
                 End If
 
-                If PBi = 1 Then
+                If bpn = 1 Then
                     If mh.KabeSyuturyokuData1Y(X, 7) = 7 Then
                         i1 = ml.Μр()
                     Else
@@ -704,7 +702,7 @@ Partial Public Class insatu
                     End If
                 End If
 
-                If PBi = 2 Then
+                If bpn = 2 Then
                     If mh.KabeSyuturyokuData2Y(X, 7) = 7 Then
                         i1 = ml.Μр()
                     Else
@@ -718,7 +716,7 @@ Partial Public Class insatu
                 PMEb = PMEi + (X * 3)
                 ｺｳ.DrawString(i1, PFont, Brushes.Black, PMEa, PMEb)
 
-                If (PBi = 1 And mh.KabeSyuturyokuData1Y(X, 17) = 1) OrElse (PBi = 2 And mh.KabeSyuturyokuData2Y(X, 17) = 1) Then
+                If (bpn = 1 And mh.KabeSyuturyokuData1Y(X, 17) = 1) OrElse (bpn = 2 And mh.KabeSyuturyokuData2Y(X, 17) = 1) Then
                     PF9 = 6
                     PFont = New Font(mh.InsatuFont, PF9, FontStyle.Regular)
 
@@ -731,8 +729,8 @@ Partial Public Class insatu
                     PFont = New Font(mh.InsatuFont, PF9, FontStyle.Regular)
                 End If
 
-                If PBi = 1 Then i1 = Format(mh.KabeSyuturyokuData1Y(X, 3), ml.kfa())
-                If PBi = 2 Then i1 = Format(mh.KabeSyuturyokuData2Y(X, 3), ml.kfa())
+                If bpn = 1 Then i1 = Format(mh.KabeSyuturyokuData1Y(X, 3), ml.kfa())
+                If bpn = 2 Then i1 = Format(mh.KabeSyuturyokuData2Y(X, 3), ml.kfa())
 
                 If Len(i1) < 10 Then i1 = Space(10 - Len(i1)) & i1
 
@@ -743,13 +741,13 @@ Partial Public Class insatu
                 ｺｳ.DrawString(i1, PFont, Brushes.Black, PMEa, PMEb)
 
                 If Check偏心率.Checked Then
-                    If PBi = 1 Then i1 = Format(mh.KabeSyuturyokuData1Y(X, 16), ml.kfa())
-                    If PBi = 2 Then i1 = Format(mh.KabeSyuturyokuData2Y(X, 16), ml.kfa())
+                    If bpn = 1 Then i1 = Format(mh.KabeSyuturyokuData1Y(X, 16), ml.kfa())
+                    If bpn = 2 Then i1 = Format(mh.KabeSyuturyokuData2Y(X, 16), ml.kfa())
 
                     Moji3 = ""
                     Cut = 0
 
-                    If PBi = 1 Then
+                    If bpn = 1 Then
                         If ((mh.TokusyuKabeHkeisanChk = True And Val(mh.KabeSyuturyokuData1Y(X, 11)) > 5) Or Val(mh.KabeSyuturyokuData1Y(X, 11)) > Val(mh.KabeSyuturyokuData1Y(X, 1))) Then
                             Moji1 = Format(mh.KabeSyuturyokuData1Y(X, 1), ml.kfa())
                             Moji2 = Format(mh.KabeSyuturyokuData1Y(X, 11), ml.kfa())
@@ -761,7 +759,7 @@ Partial Public Class insatu
                         i1 = Format(mh.KabeSyuturyokuData1Y(X, 16), ml.kfa())
                     End If
 
-                    If PBi = 2 Then
+                    If bpn = 2 Then
                         If ((mh.TokusyuKabeHkeisanChk = True And Val(mh.KabeSyuturyokuData2Y(X, 11)) > 5) Or Val(mh.KabeSyuturyokuData2Y(X, 11)) > Val(mh.KabeSyuturyokuData2Y(X, 1))) Then
                             Moji1 = Format(mh.KabeSyuturyokuData2Y(X, 1), ml.kfa())
                             Moji2 = Format(mh.KabeSyuturyokuData2Y(X, 11), ml.kfa())
@@ -807,8 +805,8 @@ Partial Public Class insatu
                     i1 = i1 & ml.lme() & Moji3
                     ｺｳ.DrawString(i1, PFont, Brushes.Black, PMEa, PMEb)
 
-                    If PBi = 1 Then i1 = Format(mh.KabeSyuturyokuData1Y(X, 4), ml.lmt())
-                    If PBi = 2 Then i1 = Format(mh.KabeSyuturyokuData2Y(X, 4), ml.lmt())
+                    If bpn = 1 Then i1 = Format(mh.KabeSyuturyokuData1Y(X, 4), ml.lmt())
+                    If bpn = 2 Then i1 = Format(mh.KabeSyuturyokuData2Y(X, 4), ml.lmt())
 
                     If Len(i1) < 15 Then i1 = Space(15 - Len(i1)) & i1
 
@@ -818,8 +816,8 @@ Partial Public Class insatu
                     i1 = i1 & ml.lme() & Moji3
                     ｺｳ.DrawString(i1, PFont, Brushes.Black, PMEa, PMEb)
 
-                    If PBi = 1 Then i1 = Format(mh.KabeSyuturyokuData1Y(X, 5) / 1000, ml.lmt())
-                    If PBi = 2 Then i1 = Format(mh.KabeSyuturyokuData2Y(X, 5) / 1000, ml.lmt())
+                    If bpn = 1 Then i1 = Format(mh.KabeSyuturyokuData1Y(X, 5) / 1000, ml.lmt())
+                    If bpn = 2 Then i1 = Format(mh.KabeSyuturyokuData2Y(X, 5) / 1000, ml.lmt())
 
                     If Len(i1) < 10 Then i1 = Space(10 - Len(i1)) & i1
 
@@ -828,8 +826,8 @@ Partial Public Class insatu
                     PMEb = PMEi + (X * 3)
                     ｺｳ.DrawString(i1, PFont, Brushes.Black, PMEa, PMEb)
 
-                    If PBi = 1 Then i1 = Format(mh.KabeSyuturyokuData1Y(X, 6) / 1000000, ml.lmt())
-                    If PBi = 2 Then i1 = Format(mh.KabeSyuturyokuData2Y(X, 6) / 1000000, ml.lmt())
+                    If bpn = 1 Then i1 = Format(mh.KabeSyuturyokuData1Y(X, 6) / 1000000, ml.lmt())
+                    If bpn = 2 Then i1 = Format(mh.KabeSyuturyokuData2Y(X, 6) / 1000000, ml.lmt())
 
                     If Len(i1) < 15 Then i1 = Space(15 - Len(i1)) & i1
 
@@ -852,16 +850,16 @@ Partial Public Class insatu
 
             PMEi = PMEi + (X - 1) * 3
 
-            If mh.Seino_KabeMaisuDataY(PBi) = 0 Then
+            If mh.Seino_KabeMaisuDataY(bpn) = 0 Then
 
                 PMEi = PMEi + 3
 
             Else
 
-                For X = 1 To mh.Seino_KabeMaisuDataY(PBi)
+                For X = 1 To mh.Seino_KabeMaisuDataY(bpn)
 
-                    If PBi = 1 Then i1 = Format(mh.Seino_KabeSyuturyokuData1Y(X, 0) / 1000, ml.lmt())
-                    If PBi = 2 Then i1 = Format(mh.Seino_KabeSyuturyokuData2Y(X, 0) / 1000, ml.lmt())
+                    If bpn = 1 Then i1 = Format(mh.Seino_KabeSyuturyokuData1Y(X, 0) / 1000, ml.lmt())
+                    If bpn = 2 Then i1 = Format(mh.Seino_KabeSyuturyokuData2Y(X, 0) / 1000, ml.lmt())
 
                     i1 = Space(10 - Len(i1)) & i1
 
@@ -870,8 +868,8 @@ Partial Public Class insatu
                     PMEb = PMEi + (X * 3)
                     ｺｳ.DrawString(i1, PFont, Brushes.Black, PMEa, PMEb)
 
-                    If PBi = 1 Then i1 = Format(mh.Seino_KabeSyuturyokuData1Y(X, 1), ml.kfa())
-                    If PBi = 2 Then i1 = Format(mh.Seino_KabeSyuturyokuData2Y(X, 1), ml.kfa())
+                    If bpn = 1 Then i1 = Format(mh.Seino_KabeSyuturyokuData1Y(X, 1), ml.kfa())
+                    If bpn = 2 Then i1 = Format(mh.Seino_KabeSyuturyokuData2Y(X, 1), ml.kfa())
 
                     i1 = Space(10 - Len(i1)) & i1
 
@@ -880,8 +878,8 @@ Partial Public Class insatu
                     PMEb = PMEi + (X * 3)
                     ｺｳ.DrawString(i1, PFont, Brushes.Black, PMEa, PMEb)
 
-                    If PBi = 1 Then i1 = Format(mh.Seino_KabeSyuturyokuData1Y(X, 2) / 10, ml.kfa())
-                    If PBi = 2 Then i1 = Format(mh.Seino_KabeSyuturyokuData2Y(X, 2) / 10, ml.kfa())
+                    If bpn = 1 Then i1 = Format(mh.Seino_KabeSyuturyokuData1Y(X, 2) / 10, ml.kfa())
+                    If bpn = 2 Then i1 = Format(mh.Seino_KabeSyuturyokuData2Y(X, 2) / 10, ml.kfa())
 
                     i1 = Space(10 - Len(i1)) & i1
 
@@ -890,7 +888,7 @@ Partial Public Class insatu
                     PMEb = PMEi + (X * 3)
                     ｺｳ.DrawString(i1, PFont, Brushes.Black, PMEa, PMEb)
 
-                    If (PBi = 1 And mh.Seino_KabeSyuturyokuData1Y(X, 9) = 1) OrElse (PBi = 2 And mh.Seino_KabeSyuturyokuData2Y(X, 9) = 1) Then
+                    If (bpn = 1 And mh.Seino_KabeSyuturyokuData1Y(X, 9) = 1) OrElse (bpn = 2 And mh.Seino_KabeSyuturyokuData2Y(X, 9) = 1) Then
 
                         PF9 = 6
                         PFont = New Font(mh.InsatuFont, PF9, FontStyle.Regular)
@@ -904,8 +902,8 @@ Partial Public Class insatu
 
                     End If
 
-                    If PBi = 1 Then i1 = Format(mh.Seino_KabeSyuturyokuData1Y(X, 3), ml.kfa())
-                    If PBi = 2 Then i1 = Format(mh.Seino_KabeSyuturyokuData2Y(X, 3), ml.kfa())
+                    If bpn = 1 Then i1 = Format(mh.Seino_KabeSyuturyokuData1Y(X, 3), ml.kfa())
+                    If bpn = 2 Then i1 = Format(mh.Seino_KabeSyuturyokuData2Y(X, 3), ml.kfa())
 
                     i1 = Space(10 - Len(i1)) & i1
 
@@ -914,8 +912,8 @@ Partial Public Class insatu
                     PMEb = PMEi + (X * 3)
                     ｺｳ.DrawString(i1, PFont, Brushes.Black, PMEa, PMEb)
 
-                    If PBi = 1 Then i1 = mh.Seino_KabeSyuturyokuData1Y(X, 4)
-                    If PBi = 2 Then i1 = mh.Seino_KabeSyuturyokuData2Y(X, 4)
+                    If bpn = 1 Then i1 = mh.Seino_KabeSyuturyokuData1Y(X, 4)
+                    If bpn = 2 Then i1 = mh.Seino_KabeSyuturyokuData2Y(X, 4)
 
                     ' As in the X branch, whatever Seino_Kabe_Senhen_View leaves in i1 is what
                     ' gets drawn.
@@ -929,7 +927,7 @@ Partial Public Class insatu
                     ' In this branch the limit adds the wall-row count, so wall rows and
                     ' performance rows together stop at 77. The test is an equality, so it
                     ' triggers only when the sum reaches exactly 77 inside this loop.
-                    If mh.KabeMaisuDataY(PBi) + X = 77 Then GoTo 次ぺージが必要
+                    If mh.KabeMaisuDataY(bpn) + X = 77 Then GoTo 次ぺージが必要
 
                 Next
 
@@ -963,7 +961,7 @@ Partial Public Class insatu
 
         If Check偏心率.Checked Then
 
-            If PBj = 1 Then
+            If bpk = 1 Then
                 i1 = ml.ΠΈ()
             Else
                 i1 = ml.ΠΉ()
@@ -973,7 +971,7 @@ Partial Public Class insatu
             PMEb = PMEi - S1.Height / 2
             ｺｳ.DrawString(i1, PFont, Brushes.Black, PMEa, PMEb)
 
-            If PBj = 1 Then
+            If bpk = 1 Then
                 i1 = ml.ΠΊ()
             Else
                 i1 = ml.ΠΌ()
@@ -984,7 +982,7 @@ Partial Public Class insatu
             PMEb = PMEi - S1.Height / 2
             ｺｳ.DrawString(i1, PFont, Brushes.Black, PMEa, PMEb)
 
-            If PBj = 1 Then
+            If bpk = 1 Then
                 i1 = ml.ΠΎ()
             Else
                 i1 = ml.ΠΏ()
@@ -1031,10 +1029,10 @@ Partial Public Class insatu
         PMEi = PMEi + 4
 
         If mh.KeisanHoho <> 21 Then
-            If PBj = 1 Then
-                i1 = Format(mh.Seino_SumKabeRyoX(PBi), ml.kfa())
+            If bpk = 1 Then
+                i1 = Format(mh.Seino_SumKabeRyoX(bpn), ml.kfa())
             Else
-                i1 = Format(mh.Seino_SumKabeRyoY(PBi), ml.kfa())
+                i1 = Format(mh.Seino_SumKabeRyoY(bpn), ml.kfa())
             End If
         End If
 
@@ -1046,10 +1044,10 @@ Partial Public Class insatu
 
         If Check偏心率.Checked Then
             If mh.KeisanHoho <> 21 Then
-                If PBj = 1 Then
-                    i1 = Format(mh.Seino_SumKabeRyo50upX(PBi), ml.kfa())
+                If bpk = 1 Then
+                    i1 = Format(mh.Seino_SumKabeRyo50upX(bpn), ml.kfa())
                 Else
-                    i1 = Format(mh.Seino_SumKabeRyo50upY(PBi), ml.kfa())
+                    i1 = Format(mh.Seino_SumKabeRyo50upY(bpn), ml.kfa())
                 End If
             End If
 
@@ -1059,10 +1057,10 @@ Partial Public Class insatu
             ｺｳ.DrawString(i1, PFont, Brushes.Black, PMEa, PMEb)
 
             If mh.KeisanHoho <> 21 Then
-                If PBj = 1 Then
-                    i1 = Format(mh.Seino_SumKabeKryoriX(PBi) / 1000, ml.lmt())
+                If bpk = 1 Then
+                    i1 = Format(mh.Seino_SumKabeKryoriX(bpn) / 1000, ml.lmt())
                 Else
-                    i1 = Format(mh.Seino_SumKabeKryoriY(PBi) / 1000, ml.lmt())
+                    i1 = Format(mh.Seino_SumKabeKryoriY(bpn) / 1000, ml.lmt())
                 End If
             End If
 
@@ -1072,10 +1070,10 @@ Partial Public Class insatu
             ｺｳ.DrawString(i1, PFont, Brushes.Black, PMEa, PMEb)
 
             If mh.KeisanHoho <> 21 Then
-                If PBj = 1 Then
-                    i1 = Format(mh.Seino_SumKabeNejiriX(PBi) / 1000000, ml.lmt())
+                If bpk = 1 Then
+                    i1 = Format(mh.Seino_SumKabeNejiriX(bpn) / 1000000, ml.lmt())
                 Else
-                    i1 = Format(mh.Seino_SumKabeNejiriY(PBi) / 1000000, ml.lmt())
+                    i1 = Format(mh.Seino_SumKabeNejiriY(bpn) / 1000000, ml.lmt())
                 End If
             End If
 
@@ -1086,10 +1084,10 @@ Partial Public Class insatu
         End If
 
         If bBunbu Then
-            If PBj = 1 Then
-                i1 = Format(mh.Seino_JUNKabeRyoX(PBi), ml.kfa())
+            If bpk = 1 Then
+                i1 = Format(mh.Seino_JUNKabeRyoX(bpn), ml.kfa())
             Else
-                i1 = Format(mh.Seino_JUNKabeRyoY(PBi), ml.kfa())
+                i1 = Format(mh.Seino_JUNKabeRyoY(bpn), ml.kfa())
             End If
             S1 = ｺｳ.MeasureString(i1, PFont, 1000, Moji)
             ' Centred on 170 rather than right-aligned.
@@ -1101,10 +1099,10 @@ Partial Public Class insatu
         End If
 
         If mh.KeisanHoho <> 21 Then
-            If PBj = 1 Then
+            If bpk = 1 Then
                 ' The extra line prints only when SumKabeRyoX1 exceeds the performance total. It
                 ' moves the cursor down 4 so that the frame drawn later encloses it.
-                If mh.SumKabeRyoX1(PBi) > mh.Seino_SumKabeRyoX(PBi) Then
+                If mh.SumKabeRyoX1(bpn) > mh.Seino_SumKabeRyoX(bpn) Then
                     PMEi = PMEi + 4
                     i1 = ml.ΠΑ()
                     S1 = ｺｳ.MeasureString(i1, PFont, 1000, Moji)
@@ -1114,16 +1112,16 @@ Partial Public Class insatu
 
                     ' The width is measured without the closing ml.lpw(). The opening text and the
                     ' number therefore end at 75, and the closing text runs past that point.
-                    i1 = ml.lpv() & Format(mh.SumKabeRyoX1(PBi), ml.kfa())
+                    i1 = ml.lpv() & Format(mh.SumKabeRyoX1(bpn), ml.kfa())
                     S1 = ｺｳ.MeasureString(i1, PFont, 1000, Moji)
                     PMEa = mh.PLeft + 75 - S1.Width
                     PMEb = PMEi - S1.Height / 2
 
-                    i1 = ml.lpv() & Format(mh.SumKabeRyoX1(PBi), ml.kfa()) & ml.lpw()
+                    i1 = ml.lpv() & Format(mh.SumKabeRyoX1(bpn), ml.kfa()) & ml.lpw()
                     ｺｳ.DrawString(i1, PFont, Brushes.Black, PMEa, PMEb)
                 End If
             Else
-                If mh.SumKabeRyoY1(PBi) > mh.Seino_SumKabeRyoY(PBi) Then
+                If mh.SumKabeRyoY1(bpn) > mh.Seino_SumKabeRyoY(bpn) Then
                     PMEi = PMEi + 4
                     i1 = ml.ΠΑ()
                     S1 = ｺｳ.MeasureString(i1, PFont, 1000, Moji)
@@ -1131,22 +1129,22 @@ Partial Public Class insatu
                     PMEb = PMEi - S1.Height / 2
                     ｺｳ.DrawString(i1, PFont, Brushes.Black, PMEa, PMEb)
 
-                    i1 = ml.lpv() & Format(mh.SumKabeRyoY1(PBi), ml.kfa())
+                    i1 = ml.lpv() & Format(mh.SumKabeRyoY1(bpn), ml.kfa())
                     S1 = ｺｳ.MeasureString(i1, PFont, 1000, Moji)
                     PMEa = mh.PLeft + 75 - S1.Width
                     PMEb = PMEi - S1.Height / 2
 
-                    i1 = ml.lpv() & Format(mh.SumKabeRyoY1(PBi), ml.kfa()) & ml.lpw()
+                    i1 = ml.lpv() & Format(mh.SumKabeRyoY1(bpn), ml.kfa()) & ml.lpw()
                     ｺｳ.DrawString(i1, PFont, Brushes.Black, PMEa, PMEb)
                 End If
             End If
         End If
 
-        If PBi = 1 And mh.TokusyuKabeHkeisanChk And mh.Bairiitu50upChk(0) Then
+        If bpn = 1 And mh.TokusyuKabeHkeisanChk And mh.Bairiitu50upChk(0) Then
 
-        ElseIf (PBi = 2 And mh.TokusyuKabeHkeisanChk And mh.Bairiitu50upChk(1)) Then
+        ElseIf (bpn = 2 And mh.TokusyuKabeHkeisanChk And mh.Bairiitu50upChk(1)) Then
 
-        ElseIf (PBi = 3 And mh.TokusyuKabeHkeisanChk And mh.Bairiitu50upChk(2)) Then
+        ElseIf (bpn = 3 And mh.TokusyuKabeHkeisanChk And mh.Bairiitu50upChk(2)) Then
 
         End If
 
@@ -1185,7 +1183,7 @@ Partial Public Class insatu
             PF9 = 8
             PFont = New Font(mh.InsatuFont, PF9, FontStyle.Regular)
 
-            If PBj = 1 Then
+            If bpk = 1 Then
                 ' The notes go on one line, 3 units below the frame. When the ΠΒ note comes first,
                 ' the other notes shift right to make room: 17 becomes 34, 37 becomes 54 and 66
                 ' becomes 82.
@@ -1219,7 +1217,7 @@ Partial Public Class insatu
 
                 ' boo and bop decide this note for floors 1 and 2 only; other floors never print
                 ' it.
-                If (PBi = 1 And boo) = True OrElse (PBi = 2 And bop) = True Then
+                If (bpn = 1 And boo) = True OrElse (bpn = 2 And bop) = True Then
 
                     i1 = ml.ΠΕ()
                     S1 = ｺｳ.MeasureString(i1, PFont, 3000, Moji)
@@ -1273,7 +1271,7 @@ Partial Public Class insatu
 
                 End If
 
-                If (PBi = 1 And boo) = True OrElse (PBi = 2 And bop) = True Then
+                If (bpn = 1 And boo) = True OrElse (bpn = 2 And bop) = True Then
                     i1 = ml.ΠΕ()
                     S1 = ｺｳ.MeasureString(i1, PFont, 3000, Moji)
                     If Kasidori_Ctrl = 1 Then PMEa = mh.PLeft + 82
@@ -1302,12 +1300,12 @@ Partial Public Class insatu
 
         ' The second direction goes on the same page only when all rows of both directions fit in
         ' 180 units at 3 per row. For example, 20 + 5 + 25 + 8 = 58 rows gives 174, so it
-        ' continues; 61 rows gives 183, so it stops. PBj is left at 2 after the jump, so the
+        ' continues; 61 rows gives 183, so it stops. bpk is left at 2 after the jump, so the
         ' caller sees the last direction printed.
-        If PBj = 1 Then
+        If bpk = 1 Then
             If mh.KeisanHoho <> 21 Then
-                If (mh.KabeMaisuDataX(PBi) + mh.Seino_KabeMaisuDataX(PBi) + mh.KabeMaisuDataY(PBi) + mh.Seino_KabeMaisuDataY(PBi)) * 3 <= 180 Then
-                    PBj = 2
+                If (mh.KabeMaisuDataX(bpn) + mh.Seino_KabeMaisuDataX(bpn) + mh.KabeMaisuDataY(bpn) + mh.Seino_KabeMaisuDataY(bpn)) * 3 <= 180 Then
+                    bpk = 2
                     GoTo 壁量集計ç
                 End If
             End If

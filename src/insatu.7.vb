@@ -13,7 +13,7 @@ Partial Public Class insatu
     ''' and ratios, symbol legend, damper legend and floor-area table. Positions are offsets from
     ''' mh.PLeft and mh.PTop in the page units of g.
     ''' </summary>
-    Private Sub DrawHeader(ByVal g As Graphics)
+    Private Sub 図要素描画18(ByVal g As Graphics)
         Dim overFlag, diffFlag As Integer
         Dim rowY As Single
         Dim rowTopY As Single
