@@ -7,14 +7,12 @@ Partial Public Class insatu
     Private 目次ページカウント As Double
     Private 目次ページ数 As Integer
     Private 表紙印刷順 As Integer
-    Private 区画描画Chk As Boolean
     Private KENKOKU_SETUGO_COUNT As Integer
     Private KENKOKU_SETUGO_FLG As Boolean
     Private SETUGO_NASHI As Single
     Private 金物描画Chk As Boolean
     Private 耐風描画Chk As Boolean
     Private KabeSyurui As String
-    Private 平面図印刷順 As Boolean
 
     ''' <summary>
     ''' Called by PrintDocument1 once per page. All progress lives in form-level fields that
@@ -121,7 +119,7 @@ Partial Public Class insatu
                             Application.Exit()
                         End If
 
-                        平面図印刷順 = True
+                        bre = True
                         ' 平面図Ａ３ switches this section to counting plan pages; the plans
                         ' themselves are not drawn here.
                         If Check平面図Ａ３.Checked = False Then
@@ -1654,7 +1652,7 @@ Print_Page5_1:
                 brj = 1
                 平面図A3見出し描画(e.Graphics)
                 図要素描画13(e.Graphics)
-                区画描画Chk = True
+                bri = True
                 図要素描画03(e.Graphics)
                 図要素描画01(e.Graphics)
                 図要素描画02(e.Graphics)
@@ -1665,7 +1663,7 @@ Print_Page5_1:
                     図要素描画15(e.Graphics)
                 End If
                 図要素描画12(e.Graphics)
-                区画描画Chk = False
+                bri = False
                 If bpn = Kaidate + 1 Then
                     bpn = 1
                     印刷順4_1 = 1
@@ -3095,7 +3093,7 @@ N値計算印刷:
             ' the flag, each floor takes a page.
             Do
                 Call 水平構面平面描画(e.Graphics)
-                区画描画Chk = True
+                bri = True
                 bta = True
                 Call 図要素描画03(e.Graphics)
                 Call 水平構面要素描画1(e.Graphics)
@@ -3105,7 +3103,7 @@ N値計算印刷:
                 Call 水平構面記号描画(e.Graphics)
                 Call 図要素描画10(e.Graphics)
                 Call 図要素描画12(e.Graphics)
-                区画描画Chk = False
+                bri = False
                 bta = False
                 ' After the last floor, bpn and brj return to 1 for the next section.
                 If bpn = Kaidate + 1 Then
@@ -3185,7 +3183,7 @@ N値計算印刷:
             ' Example: starting at 1 with Kaidate = 1 and no flag gives four pages.
             Do
                 Call 床区画平面描画(e.Graphics)
-                区画描画Chk = True
+                bri = True
                 bta = True
                 brj = YukaKukakuHoko
                 Call 図要素描画03(e.Graphics)
@@ -3195,7 +3193,7 @@ N値計算印刷:
                 Call 図要素描画05(e.Graphics)
                 Call 床区画記号描画(e.Graphics)
                 Call 図要素描画12(e.Graphics)
-                区画描画Chk = False
+                bri = False
                 bta = False
                 If YukaKukakuHoko = 1 Then
                     YukaKukakuHoko = 2

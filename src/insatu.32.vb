@@ -10,7 +10,7 @@ Partial Public Class insatu
     ''' with a second one that restores it. Every Translate/Rotate pair is undone in reverse order.
     ''' A step that leaves one of these open shifts or mirrors everything drawn after it.
     ''' </summary>
-    Private Sub 図要素描画12(ByVal g As System.Drawing.Graphics)
+    Private Sub 図要素描画10(ByVal g As System.Drawing.Graphics)
 
         Dim myPen As New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))
 

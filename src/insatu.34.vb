@@ -13,7 +13,7 @@ Partial Public Class insatu
     Private urahan As Boolean
     Dim scale_mode As Object
     Private GetJikumei As String
-    Private Sub Sin_Print(ByVal cg As Graphics)
+    Private Sub 図要素描画02(ByVal cg As Graphics)
 
         Dim myBrush3 As New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim f_size As Single
@@ -27,16 +27,16 @@ Partial Public Class insatu
         ' With no axes there is nothing to label, so fonts are never created.
         If mh.SinCount = 0 Then Exit Sub
         '文字列を描画する
-        f_size = CSng(900 / (1 + scale_))
+        f_size = CSng(900 / (1 + brh))
         ' In 1.4 mode the size is cut further and truncated, e.g. 90 / 1.4 = 64.28 becomes 64.
-        If scale_mode = 1.4 Then f_size = Fix(f_size / 1.4)
+        If bto = 1.4 Then f_size = Fix(f_size / 1.4)
 
 
-        If mh.InsatuFont = ml.FontName1 Then
-            baseFont = New System.Drawing.Font(ml.FontName2, f_size, System.Drawing.FontStyle.Regular)
+        If mh.InsatuFont = ml.Ό Then
+            baseFont = New System.Drawing.Font(ml.kty, f_size, System.Drawing.FontStyle.Regular)
 
         Else
-            baseFont = New System.Drawing.Font(ml.FontName3, f_size, System.Drawing.FontStyle.Regular)
+            baseFont = New System.Drawing.Font(ml.nri, f_size, System.Drawing.FontStyle.Regular)
         End If
 
         For i = 1 To mh.SinCount
@@ -45,7 +45,7 @@ Partial Public Class insatu
             If mh.SinData(i, 0) = 1 Then
                 ' Back-side printing and monochrome printing both force black. In colour, type-9
                 ' axes are green and all others red.
-                If urahan = False Then
+                If bta = False Then
                     If Checkカラー印刷.Checked = True Then
                         If mh.SinData(i, 7) = 9 Then
                             myBrush3 = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(0, 125, 0)))
@@ -61,20 +61,20 @@ Partial Public Class insatu
                 If maincad.任意軸名ToolStripMenuItem.Checked = True Then
                     ' The JikumeiNone marker yields an empty label rather than printing the marker
                     ' text.
-                    If mh.SinData(i, 18) = ml.JikumeiNone Then
+                    If mh.SinData(i, 18) = ml.kfb Then
                         GetJikumei = ""
                     Else
                         GetJikumei = mh.SinData(i, 18)
                     End If
 
                 ElseIf (maincad.デフォルトToolStripMenuItem.Checked = True) Then '選択中デフォルト'
-                    GetJikumei = ml.XJikuHead & mh.SinData(i, 9)
+                    GetJikumei = ml.kjh & mh.SinData(i, 9)
 
 
                 Else
 
                     If mh.XJikumei = 0 Then
-                        GetJikumei = ml.XJikuHead & mh.SinData(i, 9)
+                        GetJikumei = ml.kjh & mh.SinData(i, 9)
                     ElseIf mh.XJikumei = 3 Then
                         GetJikumei = mh.SinData(i, 9)
 
@@ -93,14 +93,14 @@ Partial Public Class insatu
                 '描画位置
 
                 drawPoint.X = CSng(Int(Val(mh.SinData(i, 1))) - Math.Round(StringSize.Width / 2, 0))
-                drawPoint.Y = CSng(Int(ScaleYdot) - Math.Round(StringSize.Height, 0) - 50)
+                drawPoint.Y = CSng(Int(bql) - Math.Round(StringSize.Height, 0) - 50)
 
                 '指定された位置に文字列を描画する
                 cg.DrawString(GetJikumei, baseFont, myBrush3, drawPoint.X, drawPoint.Y)
 
                 cg.ScaleTransform(1, -1)
             ElseIf mh.SinData(i, 0) = 2 Then
-                If urahan = False Then
+                If bta = False Then
                     If Checkカラー印刷.Checked = True Then
                         If mh.SinData(i, 7) = 9 Then
                             myBrush3 = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(0, 125, 0)))
@@ -114,19 +114,19 @@ Partial Public Class insatu
                     myBrush3 = New SolidBrush(System.Drawing.Color.Black)
                 End If
                 If maincad.任意軸名ToolStripMenuItem.Checked = True Then
-                    If mh.SinData(i, 18) = ml.JikumeiNone Then
+                    If mh.SinData(i, 18) = ml.kfb Then
                         GetJikumei = ""
                     Else
                         GetJikumei = mh.SinData(i, 18)
                     End If
 
                 ElseIf (maincad.デフォルトToolStripMenuItem.Checked = True) Then '選択中デフォルト'
-                    GetJikumei = ml.YJikuHead & mh.SinData(i, 9)
+                    GetJikumei = ml.kji & mh.SinData(i, 9)
 
 
                 Else
                     If mh.YJikumei = 0 Then
-                        GetJikumei = ml.YJikuHead & mh.SinData(i, 9)
+                        GetJikumei = ml.kji & mh.SinData(i, 9)
                     ElseIf mh.YJikumei = 3 Then
                         GetJikumei = mh.SinData(i, 9)
 
@@ -143,7 +143,7 @@ Partial Public Class insatu
 
                 '描画位置
 
-                drawPoint.X = CSng(Int(ScaleXdot) - 150 - Math.Round(StringSize.Width, 0))
+                drawPoint.X = CSng(Int(bqk) - 150 - Math.Round(StringSize.Width, 0))
                 ' The Y coordinate is negated because text is drawn in the flipped space.
                 ' Subtracting half the height centres the label on its grid line.
                 drawPoint.Y = CSng(-Int(Val(mh.SinData(i, 2))) - Math.Round(StringSize.Height / 2, 0))
@@ -245,22 +245,23 @@ Partial Public Class insatu
     End Sub
 
     ''' <summary>
-    ''' Divides by scale_ and flips Y so drawing coordinates grow upward. The page is then shifted
-    ''' by half the start position.
+    ''' Undoes the plan frame of 図要素描画03 in reverse order, so the next drawing on the page (the
+    ''' second floor of a shared sheet, or a title in millimetres) starts from the page again. It
+    ''' needs the brh, bps, bpt, brk, bri and brj that 図要素描画03 used.
     ''' </summary>
-    Private Sub Scale_change(ByVal cg As Graphics)
-        cg.ScaleTransform(1 / scale_, -1 / scale_)
+    Private Sub 図要素描画12(ByVal cg As Graphics)
+        cg.ScaleTransform(1 / brh, -1 / brh)
 
-        ' The vertical shift depends on whether axis labels are shown with JupperFlg set, and on
-        ' the paper setting Shiyousi.
-        If sinJikuUmu = 1 And JupperFlg Then
-            If Shiyousi = 1 Then
-                cg.TranslateTransform(-Sin_startX / 2, -Sin_startY / 2 + 74)
+        ' The vertical shift is 図要素描画03's: two floors on a sheet (brk 1 with bri) put the first
+        ' (brj 1) high and the second low; otherwise one plan sits in the middle.
+        If brk = 1 And bri Then
+            If brj = 1 Then
+                cg.TranslateTransform(-bps / 2, -bpt / 2 + 74)
             Else
-                cg.TranslateTransform(-Sin_startX / 2, -Sin_startY / 2 - 46)
+                cg.TranslateTransform(-bps / 2, -bpt / 2 - 46)
             End If
         Else
-            cg.TranslateTransform(-Sin_startX / 2, -Sin_startY / 2 + 33)
+            cg.TranslateTransform(-bps / 2, -bpt / 2 + 33)
         End If
 
         System.Threading.Thread.Sleep(100)

@@ -278,7 +278,7 @@ Partial Public Class insatu
         aa.DrawString(btv, font, System.Drawing.Brushes.Black, Cx, Cy)
     End Sub
 
-	Private Sub 図要素描画02(ByVal aa As Graphics)
+	Private Sub 印刷ブレース(ByVal aa As Graphics)
         Dim Pen As New Pen(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim transBrush As Drawing.SolidBrush
         transBrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))

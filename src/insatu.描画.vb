@@ -51,67 +51,6 @@ Partial Public Class insatu
     End Sub
 
     ''' <summary>
-    ''' Writes the grid line names on the plan of floor bpn: X lines (SinData column 0 = 1) at their x
-    ''' beside the frame edge bql, Y lines (column 0 = 2) at their y beside bqk, named as the menu
-    ''' chooses, as 床区画記号描画 writes them on its own page. Text is drawn in a y-flipped space so it
-    ''' reads upright; the two flips stay paired.
-    ''' </summary>
-    Private Sub 図要素描画10(ByVal aa As Graphics)
-        Dim i As Integer
-        Dim x As Integer, y As Integer
-        Dim sz As SizeF
-        Dim sf As New StringFormat
-        Dim font1 As Font
-        Dim b As New SolidBrush(Color.Black)
-
-        If mh.SinCount = 0 Then Exit Sub
-        If mh.InsatuFont = ml.Ό Then
-            font1 = New Font(ml.kty, 200 * 5, FontStyle.Regular)
-        Else
-            font1 = New Font(ml.nri, 200 * 5, FontStyle.Regular)
-        End If
-        For i = 1 To mh.SinCount
-            If mh.SinData(i, 0) <> 1 And mh.SinData(i, 0) <> 2 Then Continue For
-            If maincad.任意軸名ToolStripMenuItem.Checked = True Then
-                If mh.SinData(i, 18) = ml.kfb Then
-                    btv = ""
-                Else
-                    btv = mh.SinData(i, 18)
-                End If
-            ElseIf mh.SinData(i, 0) = 1 Then
-                If maincad.デフォルトToolStripMenuItem.Checked = True Or mh.XJikumei = 0 Then
-                    btv = ml.kjh & mh.SinData(i, 9)
-                ElseIf mh.XJikumei = 3 Then
-                    btv = mh.SinData(i, 9)
-                Else
-                    mh.JikumeiHoko = 1 : mh.JikumeiSuji = mh.SinData(i, 9) : mh.JikumeiHenko()
-                    btv = mh.JikuNameHen
-                End If
-            Else
-                If maincad.デフォルトToolStripMenuItem.Checked = True Or mh.YJikumei = 0 Then
-                    btv = ml.kji & mh.SinData(i, 9)
-                ElseIf mh.YJikumei = 3 Then
-                    btv = mh.SinData(i, 9)
-                Else
-                    mh.JikumeiHoko = 2 : mh.JikumeiSuji = mh.SinData(i, 9) : mh.JikumeiHenko()
-                    btv = mh.JikuNameHen
-                End If
-            End If
-            aa.ScaleTransform(1, -1)
-            sz = aa.MeasureString(btv, font1, 4000, sf)
-            If mh.SinData(i, 0) = 1 Then
-                x = Int(Val(mh.SinData(i, 1))) - CInt(sz.Width / 2)
-                y = Int(bql) - CInt(sz.Height) - 50
-            Else
-                x = Int(bqk) - 150 - CInt(sz.Width)
-                y = -Int(Val(mh.SinData(i, 2))) - CInt(sz.Height / 2)
-            End If
-            aa.DrawString(btv, font1, b, x, y)
-            aa.ScaleTransform(1, -1)
-        Next
-    End Sub
-
-    ''' <summary>
     ''' Works out the joints of every frame line for the printout when the plan has grid lines in
     ''' both directions: the result tables are cleared (unless in continuation mode), the axis
     ''' tables built, then the X lines (tbg), the Y lines (tbh) and the inclined lines (tbi).
