@@ -22,7 +22,7 @@ Partial Public Class insatu
         If Kaidate = 0 Then
             Call pICON(e.Graphics)
             Call 書式設定6()
-            Call pKAKU4(e.Graphics)
+            Call 火打構面描画(e.Graphics)
             Call pKAKU3(e.Graphics)
             ' Parking the page counters at 100 keeps them clear of the values the handlers test (1
             ' to 4, 31, 32) until the next document sets them again.
@@ -41,19 +41,19 @@ Partial Public Class insatu
             bqg = 0
         Else
             書式設定7()
-            ' bpl = 1 draws the pKAKU1 page and moves bpl to 2, so the next page takes the Else
+            ' bpl = 1 draws the 火打構面2階描画 page and moves bpl to 2, so the next page takes the Else
             ' branch and ends the set.
             If bpl = 1 Then
                 Call pICON(e.Graphics)
                 Call 書式設定2()
-                Call pKAKU1(e.Graphics)
+                Call 火打構面2階描画(e.Graphics)
                 Call pKAKU3(e.Graphics)
                 bpl = bpl + 1
                 e.HasMorePages = True
             Else
                 Call pICON(e.Graphics)
                 Call 書式設定4()
-                Call pKAKU4(e.Graphics)
+                Call 火打構面描画(e.Graphics)
                 Call pKAKU3(e.Graphics)
                 bph = 100 '新ページに対応するため擬似ページphの数値変更をする。(前処理)
                 bpj = 100 '新ページに対応するため擬似ページpjの数値変更をする。(前処理)
