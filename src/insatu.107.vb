@@ -15,7 +15,7 @@ Partial Public Class insatu
     Private KabeSyurui As String
 
     ''' <summary>
-    ''' Called by PrintDocument1 once per page. All progress lives in form-level fields that
+    ''' Called by PrintDocument1 (and PrintDocument4) once per page. All progress lives in form-level fields that
     ''' survive between calls. 表紙印刷順 picks the section (Case 1 to 20), 印刷順4_1 and bpk pick
     ''' the sub-page inside it, bpn picks the floor from 1 to Kaidate + 1, and brj and
     ''' YukaKukakuHoko pick the layout variant. Every page label sets these for the next call,
@@ -162,9 +162,9 @@ Partial Public Class insatu
                                 btg = 1
                                 ' Finishing pattern used throughout. Every counter is parked
                                 ' at 100, which no Case handles, and btg returns to 1. The
-                                ' preview dialog is then pointed at PrintDocument4, so any
-                                ' further rendering it does uses that document and not this
-                                ' handler.
+                                ' preview dialog is then pointed at PrintDocument4, so printing
+                                ' from the preview prints PrintDocument4; its BeginPrint starts
+                                ' the counters again and its PrintPage runs this handler.
                                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                                 e.HasMorePages = False
                                 ' Cleared so that a split list left in progress does not carry
