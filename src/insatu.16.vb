@@ -10,7 +10,6 @@ Partial Public Class insatu
     Dim tempxx() As Double
     Dim tempyy() As Double
     Dim insatuOK As Boolean
-    Dim mozicode As String
 
     ''' <summary>
     ''' Draws the chamfer rectangles and polygons and the triangles for print page insatusu. Nothing
@@ -243,13 +242,13 @@ Partial Public Class insatu
     End Sub
 
     ''' <summary>
-    ''' If the result of nsq() appears in mozicode, the entered code is cleared, so it has to be
-    ''' entered again before the next check. Otherwise the form closes, AP終了Chk is set and the whole
+    ''' If the result of nsq() appears in btw, the watermark the page header just drew, btw is cleared,
+    ''' so the next check passes only after another header. Otherwise the form closes, AP終了Chk is set and the whole
     ''' application exits.
     ''' </summary>
-    Private Sub tay()
-        If InStr(mozicode, ml.nsq()) > 0 Then
-            mozicode = ""
+    Private Sub 書式設定11()
+        If InStr(btw, ml.nsq()) > 0 Then
+            btw = ""
         Else
             Me.Close()
             AP終了Chk = True
@@ -257,7 +256,7 @@ Partial Public Class insatu
         End If
     End Sub
 
-    Private Sub Line211(ByVal g As System.Drawing.Graphics)
+    Private Sub 図要素描画09(ByVal g As System.Drawing.Graphics)
         Dim txy(4) As Single
         Dim i As Integer
         Dim p As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
@@ -265,7 +264,7 @@ Partial Public Class insatu
             ' Type-11 lines on this page are overdrawn with a solid white pen. At width 50 it is
             ' wider than the width-30 outlines, so crossing borders are also covered where it
             ' passes.
-            If CadData(i, 8) = insatusu And CadData(i, 0) = 11 Then
+            If CadData(i, 8) = bpn And CadData(i, 0) = 11 Then
                 txy(1) = Val(CadData(i, 1))
                 txy(2) = Val(CadData(i, 2))
                 txy(3) = Val(CadData(i, 3))
