@@ -344,15 +344,6 @@ Namespace Global.ma
         Public Function FontName() As String
             Return String.Empty
         End Function
-        Public Function FontName1() As String
-            Return String.Empty
-        End Function
-        Public Function FontName2() As String
-            Return String.Empty
-        End Function
-        Public Function FontName3() As String
-            Return String.Empty
-        End Function
         Public Function FORMAT_kN() As String
             Return String.Empty
         End Function
@@ -612,9 +603,6 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function ja3() As String
-            Return String.Empty
-        End Function
-        Public Function JikumeiNone() As String
             Return String.Empty
         End Function
         Public Function K_ITHKW_BW() As String
@@ -10311,12 +10299,6 @@ Namespace Global.ma
             Return String.Empty
         End Function
         Public Function Weight() As String
-            Return String.Empty
-        End Function
-        Public Function XJikuHead() As String
-            Return String.Empty
-        End Function
-        Public Function YJikuHead() As String
             Return String.Empty
         End Function
         Public Function Ymd行() As String
