@@ -754,4 +754,145 @@ nextstep4:
         Next j
     End Sub
 
+    ''' <summary>
+    ''' Adds the free-shape attic blocks to the quarter-zone totals that tch fills. tch takes only the
+    ''' blocks with column 11 = 0 and reads each as its bounding box; these are the kind-10 blocks with
+    ''' column 11 not 0, whose four corners are drawn in row order. Floors, quarter lines, tables,
+    ''' columns, heights and the Fix to four decimals per block are those of tch: each floor's blocks
+    ''' against its own lines go to JusikuKoyaMenseki, floor 2 and 3 blocks against floor 1's lines
+    ''' to TA1, floor 3 blocks against floor 2's lines to TA2. A block is cut as the two triangles of
+    ''' corners 0-1-2 and 0-2-3; tco gives a triangle's crossings with the quarter line that ipl
+    ''' names (1 x = ioo, 2 x = iop, 3 y = ioo, 4 y = iop).
+    ''' </summary>
+    Private Sub tcl()
+        Dim tx As Integer
+        For tx = 1 To 3
+            ' X pass: columns 0 (below ioo) and 1 (above iop).
+            If ma.mh.MaxWidthX1(tx) <> ma.mh.MaxWidthX2(tx) Then
+                If ma.mh.MaxWidthX1(tx) < ma.mh.MaxWidthX2(tx) Then
+                    ioo = (ma.mh.MaxWidthX2(tx) - ma.mh.MaxWidthX1(tx)) / 4 + ma.mh.MaxWidthX1(tx)
+                    iop = ma.mh.MaxWidthX2(tx) - (ma.mh.MaxWidthX2(tx) - ma.mh.MaxWidthX1(tx)) / 4
+                Else
+                    ioo = (ma.mh.MaxWidthX1(tx) - ma.mh.MaxWidthX2(tx)) / 4 + ma.mh.MaxWidthX2(tx)
+                    iop = ma.mh.MaxWidthX1(tx) - (ma.mh.MaxWidthX1(tx) - ma.mh.MaxWidthX2(tx)) / 4
+                End If
+                tclKai(tx, ma.mh.JusikuKoyaMenseki, 1, 0)
+                If tx = 1 Then
+                    tclKai(2, ma.mh.JusikuKoyaMensekiTA1, 1, 0)
+                    tclKai(3, ma.mh.JusikuKoyaMensekiTA1, 1, 0)
+                ElseIf tx = 2 Then
+                    tclKai(3, ma.mh.JusikuKoyaMensekiTA2, 1, 0)
+                End If
+            End If
+            ' Y pass: columns 2 (below ioo) and 3 (above iop).
+            If ma.mh.MaxWidthY1(tx) <> ma.mh.MaxWidthY2(tx) Then
+                If ma.mh.MaxWidthY1(tx) < ma.mh.MaxWidthY2(tx) Then
+                    ioo = (ma.mh.MaxWidthY2(tx) - ma.mh.MaxWidthY1(tx)) / 4 + ma.mh.MaxWidthY1(tx)
+                    iop = ma.mh.MaxWidthY2(tx) - (ma.mh.MaxWidthY2(tx) - ma.mh.MaxWidthY1(tx)) / 4
+                Else
+                    ioo = (ma.mh.MaxWidthY1(tx) - ma.mh.MaxWidthY2(tx)) / 4 + ma.mh.MaxWidthY2(tx)
+                    iop = ma.mh.MaxWidthY1(tx) - (ma.mh.MaxWidthY1(tx) - ma.mh.MaxWidthY2(tx)) / 4
+                End If
+                tclKai(tx, ma.mh.JusikuKoyaMenseki, 3, 2)
+                If tx = 1 Then
+                    tclKai(2, ma.mh.JusikuKoyaMensekiTA1, 3, 2)
+                    tclKai(3, ma.mh.JusikuKoyaMensekiTA1, 3, 2)
+                ElseIf tx = 2 Then
+                    tclKai(3, ma.mh.JusikuKoyaMensekiTA2, 3, 2)
+                End If
+            End If
+        Next tx
+    End Sub
+
+    ''' <summary>
+    ''' For each group of floor fl, the first four kind-10 rows with column 11 not 0 are the corners;
+    ''' as in tch, a group with fewer rows adds nothing and column 15 = 1 on the fourth row skips it.
+    ''' The part below ioo (ipl = pl) goes to column c, the part above iop (ipl = pl + 1) to c + 1.
+    ''' </summary>
+    Private Sub tclKai(ByVal fl As Integer, ByVal tbl(,) As Object, ByVal pl As Integer, ByVal c As Integer)
+        Dim i, j, k As Integer
+        Dim kx(3), ky(3) As Double
+        For j = 1 To ma.mh.Kaku4Count
+            k = 0
+            For i = 1 To ma.mh.LineCount
+                If ma.mh.CadData(i, 9) = j And ma.mh.CadData(i, 0) = 10 And ma.mh.CadData(i, 11) <> 0 And ma.mh.CadData(i, 8) = fl Then
+                    kx(k) = ma.mh.CadData(i, 1)
+                    ky(k) = ma.mh.CadData(i, 2)
+                    k = k + 1
+                    If k = 4 Then
+                        If ma.mh.CadData(i, 15) <> 1 Then
+                            tbl(fl, c) = tbl(fl, c) + Fix(tclMen(kx, ky, pl) * (ma.mh.MaxKoyaTakasa(fl) / 2.1) / 100) / 10000
+                            tbl(fl, c + 1) = tbl(fl, c + 1) + Fix(tclMen(kx, ky, pl + 1) * (ma.mh.MaxKoyaTakasa(fl) / 2.1) / 100) / 10000
+                        End If
+                        Exit For
+                    End If
+                End If
+            Next i
+        Next j
+    End Sub
+
+    ''' <summary>
+    ''' Area of the block with corners kx, ky that lies beyond the quarter line ipl = pl: below the
+    ''' line for 1 and 3, above it for 2 and 4.
+    ''' </summary>
+    Private Function tclMen(ByVal kx() As Double, ByVal ky() As Double, ByVal pl As Integer) As Double
+        ipl = pl
+        Return tclSankaku(kx(0), ky(0), kx(1), ky(1), kx(2), ky(2)) + tclSankaku(kx(0), ky(0), kx(2), ky(2), kx(3), ky(3))
+    End Function
+
+    ''' <summary>
+    ''' Area of one triangle beyond the line ipl. A triangle wholly beyond it counts whole, one wholly
+    ''' short of it (a corner on the line counts as short) counts nothing. A cut triangle is handed
+    ''' to tco in ios/iot, closed by repeating its first corner in slot 3 and starting at a corner
+    ''' that lies on the line if it has one, so the two crossings in ioq/ior are distinct. With one
+    ''' corner beyond, the part is that corner with the two crossings; with two, the whole less the
+    ''' third corner's part.
+    ''' </summary>
+    Private Function tclSankaku(ByVal ax As Double, ByVal ay As Double, ByVal bx As Double, ByVal by As Double, ByVal cx As Double, ByVal cy As Double) As Double
+        Dim px() As Double = {ax, bx, cx}
+        Dim py() As Double = {ay, by, cy}
+        Dim d(2) As Double
+        Dim n, nIn, nOut, nOn, s As Integer
+        Dim v As Double
+        If ipl = 1 Or ipl = 3 Then v = ioo Else v = iop
+        nIn = 0 : nOut = 0 : nOn = -1
+        For n = 0 To 2
+            If ipl = 1 Or ipl = 2 Then d(n) = px(n) - v Else d(n) = py(n) - v
+            ' Below the line for 1 and 3, above it for 2 and 4.
+            If ipl = 1 Or ipl = 3 Then d(n) = -d(n)
+            If d(n) > 0 Then
+                nIn = nIn + 1
+            ElseIf d(n) < 0 Then
+                nOut = nOut + 1
+            Else
+                nOn = n
+            End If
+        Next n
+        If nIn = 0 Then Return 0
+        If nOut = 0 Then Return tclMenseki(ax, ay, bx, by, cx, cy)
+        If nOn < 0 Then s = 0 Else s = nOn
+        For n = 0 To 2
+            ios(n) = px((s + n) Mod 3)
+            iot(n) = py((s + n) Mod 3)
+        Next n
+        ios(3) = ios(0)
+        iot(3) = iot(0)
+        tco()
+        For n = 0 To 2
+            If nIn = 1 And d(n) > 0 Then
+                Return tclMenseki(px(n), py(n), ioq(0), ior(0), ioq(1), ior(1))
+            ElseIf nIn = 2 And d(n) < 0 Then
+                Return tclMenseki(ax, ay, bx, by, cx, cy) - tclMenseki(px(n), py(n), ioq(0), ior(0), ioq(1), ior(1))
+            End If
+        Next n
+        Return 0
+    End Function
+
+    ''' <summary>
+    ''' Area of the triangle with the given corners.
+    ''' </summary>
+    Private Function tclMenseki(ByVal ax As Double, ByVal ay As Double, ByVal bx As Double, ByVal by As Double, ByVal cx As Double, ByVal cy As Double) As Double
+        Return Math.Abs((bx - ax) * (cy - ay) - (cx - ax) * (by - ay)) / 2
+    End Function
+
 End Class
