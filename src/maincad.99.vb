@@ -1,7 +1,15 @@
 Partial Public Class maincad
     Inherits Form
 
-    Dim cad As Graphics
+    ''' <summary>
+    ''' The board's Graphics: the one GamenSaihyoji takes from main_bord's image as iny, with its
+    ''' translation and scale already set.
+    ''' </summary>
+    Private ReadOnly Property cad As Graphics
+        Get
+            Return iny
+        End Get
+    End Property
 #Region "通り芯線と通り芯記号の表示"
     Private Sub Toorisin_PenDraw12()
         Dim Xpencil As Integer
@@ -30,7 +38,7 @@ Partial Public Class maincad
         jmojifont = New Font(ml.kty, fsize, FontStyle.Regular)
         sf = New StringFormat
 
-        Call JuusinDeta()
+        Call tpg()
 
         ' With no lines, the composite-frame pass below is skipped as well.
         If mh.LineCount = 0 Then Exit Sub
