@@ -108,7 +108,7 @@ Partial Public Class maincad
             ma.mh.TyokuKaberituMensekiChk = False
             CheckＤＦ壁率比面積.BackColor = Color.FromKnownColor(KnownColor.Control)
             CheckＤＦ壁率比面積.Text = ma.ml.oom
-            tgk()
+            Ｔ壁率比面積()
         Else
             ma.mh.TyokuKaberituMensekiChk = True
             CheckＤＦ壁率比面積.BackColor = Color.FromArgb(192, 255, 255)

@@ -161,6 +161,68 @@ Partial Public Class maincad
         MaxKaberituMenseki(3, 1) = 壁率壁面積(3, 1)
     End Sub
 
+    ''' <summary>
+    ''' Shows the heavy-snow-area choice held in WTasetuTiku on its radios: 1 general, 2 heavy
+    ''' snow, the mapping Radio積雪区域_CheckedChanged writes. That handler then sets the colours
+    ''' and the dependent groups. Any other value leaves the radios as they are.
+    ''' </summary>
+    Private Sub Ｔ確定多雪区域()
+        If ma.mh.WTasetuTiku = 1 Then Radio積雪一般.Checked = True
+        If ma.mh.WTasetuTiku = 2 Then Radio積雪多雪.Checked = True
+    End Sub
+
+    ''' <summary>
+    ''' Shows the snow depth held in WSekisetuHukasa on the depth radios while heavy snow is chosen,
+    ''' as Radio積雪区域_CheckedChanged does: only 1, 1.5 and 2 map to a radio.
+    ''' </summary>
+    Private Sub Ｔ積雪深()
+        If Radio積雪多雪.Checked = False Then Exit Sub
+        If ma.mh.WSekisetuHukasa = 1 Then Radio積雪10.Checked = True
+        If ma.mh.WSekisetuHukasa = 1.5 Then Radio積雪15.Checked = True
+        If ma.mh.WSekisetuHukasa = 2 Then Radio積雪20.Checked = True
+    End Sub
+
+    ''' <summary>
+    ''' Marks the floor-weight groups of storeys 1 to 3 as Check未計算_CheckedChanged does: while it
+    ''' is checked, a group whose adopted weight reads 0 gets the pale green and the others the
+    ''' control colour; while it is clear, all three get the control colour.
+    ''' </summary>
+    Private Sub Ｔ床重量()
+        Dim t() As TextBox = {Text床採用重量1, Text床採用重量2, Text床採用重量3}
+        Dim g() As GroupBox = {Group床重量1, Group床重量2, Group床重量3}
+        Dim i As Integer
+        For i = 0 To 2
+            If Check未計算.Checked And Val(t(i).Text) = 0 Then
+                g(i).BackColor = Color.FromArgb(230, 255, 230)
+            Else
+                g(i).BackColor = Color.FromKnownColor(KnownColor.Control)
+            End If
+        Next i
+    End Sub
+
+    ''' <summary>
+    ''' The note on the direct-entry flag of the wall-ratio areas: its colour and caption follow
+    ''' TyokuKaberituMensekiChk as CheckＤＦ壁率比面積_CheckedChanged sets them.
+    ''' </summary>
+    Private Sub Ｔ備考()
+        If ma.mh.TyokuKaberituMensekiChk = True Then
+            CheckＤＦ壁率比面積.BackColor = Color.FromArgb(192, 255, 255)
+            CheckＤＦ壁率比面積.Text = ma.ml.ool
+        Else
+            CheckＤＦ壁率比面積.BackColor = Color.FromKnownColor(KnownColor.Control)
+            CheckＤＦ壁率比面積.Text = ma.ml.oom
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Lays the area boxes over their labels again: the ValueChanged handler, given a sender whose
+    ''' AccessibleName selects no box, only sets the direct-entry flag when any box of the storeys
+    ''' in use differs from its label.
+    ''' </summary>
+    Private Sub Ｔ重ねチェック()
+        Numeric１階壁率面積上_ValueChanged(CheckＤＦ壁率比面積, EventArgs.Empty)
+    End Sub
+
     Private Sub Numeric１階壁率面積上_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _
     Numeric１階壁率面積上.ValueChanged,
     Numeric１階壁率面積下.ValueChanged,
