@@ -520,4 +520,49 @@ Partial Public Class SetugoKekka
 
         End If
     End Sub
+
+    ''' <summary>
+    ''' The girder-column table of a two-storey house (Radio胴差柱, drawn by jjr): one row per
+    ''' through column (CadData kind 8), at most 51, in CadData order. Columns 0 and 1 hold its X and
+    ''' Y. Column 2 is 1 when a corner column (kind 9) of storey 2 stands at the same point and
+    ''' column 3 is 1 when one of storey 1 does, matched within SakuzuGosa as NanameDesumiARI
+    ''' matches corners; otherwise 0. Column 4 is the case of the two-storey joint table: 31 when
+    ''' both storeys have the corner there, 32 when only storey 2 has it, 33 when neither has, and
+    ''' 0 (shown as no case) when only storey 1 has it. pctWheelDeltaDivision is the row count.
+    ''' </summary>
+    Private Sub 二階建の場合の倍率を計算する()
+        Dim i, j, n As Integer
+        Dim ue, sita As Integer
+        n = 0
+        For i = 1 To mh.LineCount
+            If mh.CadData(i, 0) = 8 Then
+                If n > 50 Then Exit For
+                ue = 0
+                sita = 0
+                For j = 1 To mh.LineCount
+                    If mh.CadData(j, 0) = 9 And
+                       mh.CadData(j, 1) >= mh.CadData(i, 1) - mh.SakuzuGosa And mh.CadData(j, 1) <= mh.CadData(i, 1) + mh.SakuzuGosa And
+                       mh.CadData(j, 2) >= mh.CadData(i, 2) - mh.SakuzuGosa And mh.CadData(j, 2) <= mh.CadData(i, 2) + mh.SakuzuGosa Then
+                        If mh.CadData(j, 8) = 2 Then ue = 1
+                        If mh.CadData(j, 8) = 1 Then sita = 1
+                    End If
+                Next j
+                BunkiJyouken(n, 0) = mh.CadData(i, 1)
+                BunkiJyouken(n, 1) = mh.CadData(i, 2)
+                BunkiJyouken(n, 2) = ue
+                BunkiJyouken(n, 3) = sita
+                If ue = 1 And sita = 1 Then
+                    BunkiJyouken(n, 4) = 31
+                ElseIf ue = 1 Then
+                    BunkiJyouken(n, 4) = 32
+                ElseIf sita = 0 Then
+                    BunkiJyouken(n, 4) = 33
+                Else
+                    BunkiJyouken(n, 4) = 0
+                End If
+                n = n + 1
+            End If
+        Next i
+        pctWheelDeltaDivision = n
+    End Sub
 End Class
