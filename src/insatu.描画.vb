@@ -190,4 +190,114 @@ Partial Public Class insatu
         Next
     End Sub
 
+    ''' <summary>
+    ''' Draws the base lines of a frame page, between 軸組図描画 (frame, levels, grid) and 軸組図X線描画
+    ''' (storey bands and axis labels): one dash-dot line up the frame, from the ground line to its
+    ''' top at 7500, on each grid axis that crosses the frame line, where 軸組図X線描画 labels it.
+    ''' JikuHyoji 1 takes the type-1 axes at their X (column 1), JikuHyoji 2 the type-2 axes at their
+    ''' Y (column 2); any other value draws none. It draws in the model units 軸組図描画 leaves set
+    ''' (Y upward, the frame bqk either side of 0), and an axis outside the frame is left out. In
+    ''' colour the line takes its label's colour: column 7 = 9 green, 2 red.
+    ''' </summary>
+    Private Sub 軸組図基準線描画(ByVal g As System.Drawing.Graphics)
+        Dim i As Integer, 種別 As Integer
+        Dim pos As Single
+        Dim pn As System.Drawing.Pen
+
+        If ma.mh.JikuHyoji = 1 Then
+            種別 = 1
+        ElseIf ma.mh.JikuHyoji = 2 Then
+            種別 = 2
+        Else
+            Exit Sub
+        End If
+        For i = 1 To ma.mh.SinCount
+            If ma.mh.SinData(i, 0) = 種別 Then
+                pos = Val(ma.mh.SinData(i, 種別))
+                If Math.Abs(pos) <= bqk Then
+                    pn = New Pen(Brushes.Black)
+                    If Checkカラー印刷.Checked = True Then
+                        If ma.mh.SinData(i, 7) = 9 Then
+                            pn = New Pen(ColorTranslator.FromOle(RGB(0, 125, 0)))
+                        End If
+                        If ma.mh.SinData(i, 7) = 2 Then
+                            pn = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
+                        End If
+                    End If
+                    pn.Width = 10
+                    pn.DashStyle = Drawing2D.DashStyle.DashDot
+                    g.DrawLine(pn, pos, 0, pos, 7500)
+                End If
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Draws the body of the supplementary-explanation page under its header (補足説明見出し描画,
+    ''' which sets millimetres, PLeft and PTop): the page title of its contents entry (ml.ΜЗ)
+    ''' centred across the 180 mm table, then a box for each notes text of the overview that is
+    ''' not empty (maincad's Text柱負担補足事項, then Text詳細柱負担補足事項), laid out as the column
+    ''' load pages lay out their remarks box: the heading ml.Λқ in a 20 mm column and the text,
+    ''' wrapped by txtwidthcheck at 90 bytes (at most 30 lines), 3.5 mm apart from PLeft + 25.
+    ''' The page shows its whole text, so the box grows with its lines.
+    ''' </summary>
+    Private Sub 補足説明描画(ByVal g As System.Drawing.Graphics)
+        Dim fnt As Font
+        Dim fontSize As Single
+        Dim linePen As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
+        Dim sf As New StringFormat()
+        Dim sz As SizeF
+        Dim x As Single, y As Single
+        Dim i As Integer, n As Integer
+        Dim 補足事項(1) As String
+
+        fontSize = 12
+        fnt = New Font(ma.mh.InsatuFont, fontSize, FontStyle.Regular)
+        btv = ma.ml.ΜЗ()
+        sz = g.MeasureString(btv, fnt, 5000, sf)
+        x = ma.mh.PLeft + (180 - sz.Width) / 2
+        y = ma.mh.PTop + 2
+        g.DrawString(btv, fnt, Brushes.Black, x, y)
+
+        fontSize = 9
+        fnt = New Font(ma.mh.InsatuFont, fontSize, FontStyle.Regular)
+        bqx = ma.mh.PTop + 10
+        補足事項(0) = maincad.Text柱負担補足事項.Text
+        補足事項(1) = maincad.Text詳細柱負担補足事項.Text
+        For n = 0 To 1
+            If 補足事項(n) <> "" Then
+                bqy = bqx
+                linePen.Width = 0.3
+                g.DrawLine(linePen, ma.mh.PLeft, bqx, ma.mh.PLeft + 180, bqx)
+                bqx = bqx + 4
+                btv = ma.ml.Λқ()
+                sz = g.MeasureString(btv, fnt, 5000, sf)
+                x = ma.mh.PLeft + 10 - sz.Width / 2
+                y = bqx - sz.Height / 2
+                g.DrawString(btv, fnt, Brushes.Black, x, y)
+                bou = 補足事項(n)
+                bot = 90
+                Call txtwidthcheck()
+                For i = 1 To bos
+                    btv = bor(i - 1)
+                    sz = g.MeasureString(btv, fnt, 1000, sf)
+                    x = ma.mh.PLeft + 25
+                    y = bqx + 3.5 * (i - 1) - sz.Height / 2
+                    g.DrawString(btv, fnt, Brushes.Black, x, y)
+                Next
+                If bos > 1 Then
+                    bqx = bqx + 3.5 * (bos - 1)
+                End If
+                bqx = bqx + 4
+                linePen.Width = 0.3
+                g.DrawLine(linePen, ma.mh.PLeft, bqx, ma.mh.PLeft + 180, bqx)
+                g.DrawLine(linePen, ma.mh.PLeft, bqy, ma.mh.PLeft, bqx)
+                g.DrawLine(linePen, ma.mh.PLeft + 180, bqy, ma.mh.PLeft + 180, bqx)
+                linePen.Width = 0.1
+                g.DrawLine(linePen, ma.mh.PLeft + 20, bqy, ma.mh.PLeft + 20, bqx)
+                bqx = bqx + 5
+            End If
+        Next
+    End Sub
+
 End Class
