@@ -33,6 +33,9 @@ Partial Module mh
             pageStates(index).Visible = v
 
             tabs.SuspendLayout()
+            ' Focus leaves the pages first, so that removing the page that holds it does not
+            ' make the emptied control re-enter a page that is gone and stop the rebuild.
+            tabs.Focus()
             ' Pages are rebuilt from the list taken at construction, so shown pages keep their
             ' first order.
             tabs.TabPages.Clear()
