@@ -33,9 +33,10 @@ Partial Module mh
             pageStates(index).Visible = v
 
             tabs.SuspendLayout()
-            ' Focus leaves the pages first, so that removing the page that holds it does not
-            ' make the emptied control re-enter a page that is gone and stop the rebuild.
-            tabs.Focus()
+            ' No page is selected while they are rebuilt, so that removing the page that holds the
+            ' focus does not make the control re-enter a selected page that is gone and stop the
+            ' rebuild. The first page added back is selected again.
+            tabs.SelectedIndex = -1
             ' Pages are rebuilt from the list taken at construction, so shown pages keep their
             ' first order.
             tabs.TabPages.Clear()
