@@ -111,7 +111,7 @@ Partial Public Class maincad
         Komoku(11) = Text設計事名２.Text
 
         wData(0) = ml.ooi
-        wData(1) = Space(3) & Str(2.75)
+        wData(1) = Space(3) & Microsoft.VisualBasic.Str(2.75)
         wData(8) = Komoku(10)
         wData(9) = Komoku(11)
         For i = 0 To 9
