@@ -1,0 +1,242 @@
+Imports System.IO
+Imports System.Reflection
+Imports mh = ma.mh
+
+' The file jobs of the main window: new, save, open, save as, DXF out and in, settings, help.
+Public Class FileJobTests
+    Private Shared ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "KabeChk6FileJobs")
+
+    Public Sub New()
+        Directory.CreateDirectory(Folder)
+    End Sub
+
+    Private Shared answering As System.Windows.Forms.Timer
+
+    ' Mono's message box buttons carry no DialogResult, so Harness can't answer Yes: this sets the
+    ' box's result to Harness.Answer before Harness's own timer comes round.
+    Private Shared Sub AnswerBoxes()
+        If answering IsNot Nothing Then Exit Sub
+        answering = New System.Windows.Forms.Timer() With {.Interval = 1}
+        AddHandler answering.Tick, Sub()
+                                       For Each d As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                           If d.GetType().Name = "MessageBoxForm" AndAlso d.Visible Then d.DialogResult = Harness.Answer
+                                       Next
+                                   End Sub
+        answering.Start()
+    End Sub
+
+    ' Starts from a new project, as 新規作成 leaves it.
+    Private Shared Function Fresh() As KabeChk6.maincad
+        AnswerBoxes()
+        Dim f = MainWindow()
+        mh.DXF_HyojiChk = False
+        mh.JikuHyoji = 0
+        ' Numbers FileNew reads from the settings (storey heights, combined wall codes), as a settings
+        ' file holds them: with the stand-ins, the file's name and tga's defaults are hidden values.
+        mh.KankyoSettei(310) = "2900" : mh.KankyoSettei(311) = "2900" : mh.KankyoSettei(312) = "2900"
+        mh.KankyoSettei(340) = "13" : mh.KankyoSettei(342) = "24"
+        ' Under Mono, TabPages.Clear (mh.mj.ChangeTabPageVisible) throws while the focus is inside a page.
+        f.ActiveControl = f.TabControl1
+        Harness.Answer = DialogResult.Yes
+        ' When FileNew changes the grid radio, its handler fails for want of a hidden value
+        ' (CallByName(sender, ml.kff)); New is repeated until it goes through.
+        For tries = 1 To 3
+            Try
+                f.新規作成ToolStripMenuItem.PerformClick()
+                Exit For
+            Catch ex As Exception When tries < 3
+            End Try
+        Next
+        Harness.Answer = DialogResult.OK
+        Return f
+    End Function
+
+    ' A small plan: one wall, one area, one axis and the building's name.
+    Private Shared Sub DrawPlan(f As KabeChk6.maincad)
+        mh.LineCount = 1
+        mh.CadData(1, 0) = 4 : mh.CadData(1, 1) = 0 : mh.CadData(1, 2) = 0 : mh.CadData(1, 3) = 1820 : mh.CadData(1, 4) = 0 : mh.CadData(1, 8) = 1
+        mh.MensekiCount = 1
+        mh.MensekiData(1, 0) = 1 : mh.MensekiData(1, 1) = 1820
+        mh.SinCount = 1
+        mh.SinData(1, 0) = 1 : mh.SinData(1, 1) = 910
+        f.Text工事名称.Text = "試験邸"
+    End Sub
+
+    Private Shared Sub AssertPlan(f As KabeChk6.maincad)
+        Assert.Equal(1, CInt(mh.LineCount))
+        Assert.Equal(1820, CInt(mh.CadData(1, 3)))
+        Assert.Equal(1, CInt(mh.MensekiCount))
+        Assert.Equal(1820, CInt(mh.MensekiData(1, 1)))
+        Assert.Equal(1, CInt(mh.SinCount))
+        Assert.Equal(910, CInt(mh.SinData(1, 1)))
+        Assert.Equal("試験邸", f.Text工事名称.Text)
+        Assert.Equal("試験邸", CStr(mh.Komoku(0)))
+    End Sub
+
+    ' Answers the next file dialog (Mono's own dialog window) with the path, as a user typing it
+    ' and pressing its open/save button would.
+    Private Shared Sub AnswerFileDialog(fullPath As String)
+        Dim t As New System.Windows.Forms.Timer() With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each d As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                   Dim owner = TryCast(d.GetType().GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic)?.GetValue(d), FileDialog)
+                                   If owner Is Nothing Then Continue For
+                                   t.Stop()
+                                   Dim fd = GetType(FileDialog)
+                                   Dim box = CType(fd.GetField("fileNameComboBox", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(owner), ComboBox)
+                                   box.Text = fullPath
+                                   CType(fd.GetField("openSaveButton", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(owner), Button).PerformClick()
+                               Next
+                           End Sub
+        t.Start()
+    End Sub
+
+    Private Shared Function NewPath(name As String) As String
+        Dim p = Path.Combine(Folder, name)
+        If File.Exists(p) Then File.Delete(p)
+        Return p
+    End Function
+
+    ' Opens a project as 開く does after its dialog: the loader reads iqh (ファイル読込's extension
+    ' test compares with a hidden value, so the test hands the file to tgx itself).
+    Private Shared Sub OpenProject(f As KabeChk6.maincad, file As String)
+        mh.FileChk = 1
+        SetField(f, "iqh", file)
+        Invoke(f, "tgx")
+    End Sub
+
+    <Fact>
+    Public Sub NewClearsTheDrawnPlan()
+        Ui(Sub()
+               Dim f = Fresh()
+               DrawPlan(f)
+               f.ActiveControl = f.TabControl1
+               Harness.Answer = DialogResult.Yes
+               f.新規作成ToolStripMenuItem.PerformClick()
+               Harness.Answer = DialogResult.OK
+               Assert.Equal(0, CInt(mh.LineCount))
+               Assert.Equal(0, CInt(mh.CadData(1, 0)))
+               Assert.Equal(0, CInt(mh.MensekiCount))
+               Assert.Equal("", f.Text工事名称.Text)
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SaveThenOpenBringsThePlanBack()
+        Ui(Sub()
+               Dim f = Fresh()
+               Dim file = NewPath("save1.dat")
+               DrawPlan(f)
+               mh.DATADRIVE = Folder
+               mh.FileName = Path.GetFileName(file)
+               SetField(f, "iqk", 1)
+               f.上書き保存ToolStripMenuItem.PerformClick()
+               Assert.True(IO.File.Exists(file))
+               Fresh()
+               Assert.Equal(0, CInt(mh.LineCount))
+               OpenProject(f, file)
+               AssertPlan(f)
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SaveAsWritesUnderTheNewName()
+        Ui(Sub()
+               Dim f = Fresh()
+               Dim file = NewPath("saveas.dat")
+               DrawPlan(f)
+               AnswerFileDialog(file)
+               f.名前を付けて保存ToolStripMenuItem.PerformClick()
+               Assert.Equal(Folder, mh.DATADRIVE)
+               Assert.Equal("saveas.dat", mh.FileName)
+               Assert.True(IO.File.Exists(file))
+               Fresh()
+               OpenProject(f, file)
+               AssertPlan(f)
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DxfOutWritesTheFrameRecords()
+        Ui(Sub()
+               Dim f = Fresh()
+               Dim file = NewPath("out.dxf")
+               DrawPlan(f)
+               AnswerFileDialog(file)
+               f.ＤＸＦ出力当階ToolStripMenuItem.PerformClick()
+               Dim lines = IO.File.ReadAllLines(file)
+               Assert.Equal({"0", "SECTION", "2", "ENTITIES"}, lines.Take(4).ToArray())
+               Assert.Equal({"0", "ENDSEC", "0", "EOF"}, lines.Skip(lines.Length - 4).ToArray())
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DxfInFillsTheFloorsBackData()
+        Ui(Sub()
+               Dim f = Fresh()
+               Dim file = NewPath("in.cdx")
+               ' Written with the runtime's own file I/O, in the code page the reader decodes.
+               Dim n = FreeFile()
+               FileOpen(n, file, OpenMode.Output)
+               For Each line In {"⑦CDXｺｰﾄﾞ", "②LAYER_NAME", "③BASE_LAYER", "④Line_Type", "1", "⑤X1", "100", "⑤Y1", "200", "⑤X2", "1100", "⑤Y2", "200"}
+                   PrintLine(n, line)
+               Next
+               FileClose(n)
+               ' The floor buttons dispatch on CallByName(sender, ml.kff), a hidden value: floor 1's view is set here.
+               mh.JikuHyoji = 0 : mh.Kaisu = 1
+               ' DXFファイル読込 splits the chosen path on ml.npe, a hidden value ("" refuses every path):
+               ' the reader it then calls gets the dialog's file here.
+               f.OpenFileDialog1.FileName = file
+               Invoke(f, "thi")
+               Assert.Equal(1, CInt(mh.DxfData1count))
+               Assert.Equal(1, CInt(mh.DxfData1(1, 0)))
+               Assert.Equal(1000, CInt(mh.DxfData1(1, 3) - mh.DxfData1(1, 1)))
+           End Sub)
+    End Sub
+
+    ' The settings file is KihonFolder & a hidden name: with the stand-in that is the folder itself,
+    ' which no file write can open, so the test points KihonFolder at a file name of its own.
+    <Fact>
+    Public Sub SettingsWrittenByTheDialogAreReadBackAtStart()
+        Ui(Sub()
+               Dim f = Fresh()
+               Dim keep = mh.KihonFolder
+               Try
+                   mh.KihonFolder = NewPath("kankyo")
+                   f.環境設定ToolStripMenuItem.PerformClick()
+                   Dim k = KabeChk6.My.MyProject.Forms.kankyo
+                   k.Textグリッド寸法.Text = "910"
+                   k.Text仕様１金物１.Text = "HD-1"
+                   Harness.Answer = DialogResult.Yes
+                   k.Button設定.PerformClick()
+                   Harness.Answer = DialogResult.OK
+                   Assert.True(IO.File.Exists(mh.KihonFolder))
+                   Dim written = CType(mh.KankyoSettei.Clone(), String())
+                   Array.Clear(mh.KankyoSettei, 0, mh.KankyoSettei.Length)
+                   Invoke(f, "tenpu_yobiDraw")
+                   Assert.Equal("HD-1", mh.KankyoSettei(252))
+                   Assert.Equal(written.Select(Function(s) If(s, "")), mh.KankyoSettei.Select(Function(s) If(s, "")))
+               Finally
+                   mh.KihonFolder = keep
+               End Try
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub HelpAndVersionOpenAndGiveTheWindowBack()
+        Ui(Sub()
+               AnswerBoxes()
+               Dim f = MainWindow()
+               f.ヘルプToolStripMenuItem1.PerformClick()
+               Assert.True(KabeChk6.My.MyProject.Forms.HelpForm.Visible)
+               Assert.False(f.Enabled)
+               KabeChk6.My.MyProject.Forms.HelpForm.Close()
+               Assert.True(f.Enabled)
+               f.バージョン情報ToolStripMenuItem.PerformClick()
+               Assert.True(KabeChk6.My.MyProject.Forms.Versionaa.Visible)
+               Assert.False(f.Enabled)
+               KabeChk6.My.MyProject.Forms.Versionaa.Close()
+               Assert.True(f.Enabled)
+           End Sub)
+    End Sub
+End Class
