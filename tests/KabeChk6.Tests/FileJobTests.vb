@@ -10,24 +10,12 @@ Public Class FileJobTests
         Directory.CreateDirectory(Folder)
     End Sub
 
-    Private Shared answering As System.Windows.Forms.Timer
-
-    ' Mono's message box buttons carry no DialogResult, so Harness can't answer Yes: this sets the
-    ' box's result to Harness.Answer before Harness's own timer comes round.
-    Private Shared Sub AnswerBoxes()
-        If answering IsNot Nothing Then Exit Sub
-        answering = New System.Windows.Forms.Timer() With {.Interval = 1}
-        AddHandler answering.Tick, Sub()
-                                       For Each d As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                           If d.GetType().Name = "MessageBoxForm" AndAlso d.Visible Then d.DialogResult = Harness.Answer
-                                       Next
-                                   End Sub
-        answering.Start()
-    End Sub
+    ' Mono's message boxes give their Yes button no DialogResult (None): that answer makes
+    ' Harness press it.
+    Private Const Yes As DialogResult = DialogResult.None
 
     ' Starts from a new project, as 新規作成 leaves it.
-    Private Shared Function Fresh() As KabeChk6.maincad
-        AnswerBoxes()
+    Friend Shared Function Fresh() As KabeChk6.maincad
         Dim f = MainWindow()
         mh.DXF_HyojiChk = False
         mh.JikuHyoji = 0
@@ -37,7 +25,7 @@ Public Class FileJobTests
         mh.KankyoSettei(340) = "13" : mh.KankyoSettei(342) = "24"
         ' Under Mono, TabPages.Clear (mh.mj.ChangeTabPageVisible) throws while the focus is inside a page.
         f.ActiveControl = f.TabControl1
-        Harness.Answer = DialogResult.Yes
+        Harness.Answer = Yes
         ' When FileNew changes the grid radio, its handler fails for want of a hidden value
         ' (CallByName(sender, ml.kff)); New is repeated until it goes through.
         For tries = 1 To 3
@@ -52,7 +40,7 @@ Public Class FileJobTests
     End Function
 
     ' A small plan: one wall, one area, one axis and the building's name.
-    Private Shared Sub DrawPlan(f As KabeChk6.maincad)
+    Friend Shared Sub DrawPlan(f As KabeChk6.maincad)
         mh.LineCount = 1
         mh.CadData(1, 0) = 4 : mh.CadData(1, 1) = 0 : mh.CadData(1, 2) = 0 : mh.CadData(1, 3) = 1820 : mh.CadData(1, 4) = 0 : mh.CadData(1, 8) = 1
         mh.MensekiCount = 1
@@ -111,7 +99,7 @@ Public Class FileJobTests
                Dim f = Fresh()
                DrawPlan(f)
                f.ActiveControl = f.TabControl1
-               Harness.Answer = DialogResult.Yes
+               Harness.Answer = Yes
                f.新規作成ToolStripMenuItem.PerformClick()
                Harness.Answer = DialogResult.OK
                Assert.Equal(0, CInt(mh.LineCount))
@@ -207,7 +195,7 @@ Public Class FileJobTests
                    Dim k = KabeChk6.My.MyProject.Forms.kankyo
                    k.Textグリッド寸法.Text = "910"
                    k.Text仕様１金物１.Text = "HD-1"
-                   Harness.Answer = DialogResult.Yes
+                   Harness.Answer = Yes
                    k.Button設定.PerformClick()
                    Harness.Answer = DialogResult.OK
                    Assert.True(IO.File.Exists(mh.KihonFolder))
@@ -225,8 +213,7 @@ Public Class FileJobTests
     <Fact>
     Public Sub HelpAndVersionOpenAndGiveTheWindowBack()
         Ui(Sub()
-               AnswerBoxes()
-               Dim f = MainWindow()
+                      Dim f = MainWindow()
                f.ヘルプToolStripMenuItem1.PerformClick()
                Assert.True(KabeChk6.My.MyProject.Forms.HelpForm.Visible)
                Assert.False(f.Enabled)
