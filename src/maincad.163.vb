@@ -37,6 +37,8 @@ Partial Public Class maincad
         bmp = New Bitmap(main_bord.Width, main_bord.Height)
         main_bord.Image = bmp
         iny = Graphics.FromImage(main_bord.Image)
+        ' Routines that measure labels or mark lines on the board (teg, ImgXkTyokkakuMeimokuHaba) draw through ioc.
+        ioc = iny
         iny.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAliasGridFit
 
         ' The initial scale is set once. For example, HyojunBairitu 5 gives 5 × 0.005 + 0.023 =
