@@ -1,0 +1,218 @@
+Imports System.Reflection
+Imports ma
+
+' J10-J12: drawing on a floor, bulk delete/copy, attribute editing; then the rules they rest on.
+Public Class DrawingTests
+    ' A drawing with nothing stored, on floor 1 of a two-storey house. mh.FileNew (the New job)
+    ' can't finish here: its radio resets throw for want of hidden values (the radio's case read
+    ' through a hidden property name, weights parsed from hidden default texts), so the tables it
+    ' clears are cleared here.
+    Private Function Floor1() As KabeChk6.maincad
+        Dim f = MainWindow()
+        mh.LineCount = 0 : Array.Clear(mh.CadData, 0, mh.CadData.Length)
+        mh.SinCount = 0 : mh.XSinCount = 0 : mh.YSinCount = 0 : Array.Clear(mh.SinData, 0, mh.SinData.Length)
+        mh.Kaidate = 1 : mh.drawFlag = False : mh.bDown = False
+        ' Case 16 of ToolStrip概要_Click (１階): the button's case is read through a hidden property name.
+        mh.Kaisu = 1
+        Invoke(f, "床データ復元取得")
+        ' The shared floor-plan layout of Cases 16-18: the edit menu opens, the board is drawn again.
+        f.編集ToolStripMenuItem.Enabled = True
+        SetField(f, "ioj", False)
+        f.GamenSaihyoji()
+        Return f
+    End Function
+
+    ' A left click on the board, pressed and released at pixel (x, y).
+    Private Sub Click(f As KabeChk6.maincad, x As Integer, y As Integer)
+        Dim a As New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)
+        Dim raise = Function(n As String) GetType(Control).GetMethod(n, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.main_bord, New Object() {a})
+        raise("OnMouseDown")
+        raise("OnMouseUp")
+    End Sub
+
+    ' The wall tool (壁10, Case 31 of RadioButton等分割_CheckedChanged; the radio's case is read
+    ' through a hidden property name): mode 1, WorkStyle 9.
+    Private Sub WallTool()
+        mh.WorkSentakuSyile = 1 : mh.WorkStyle = 9 : mh.KabeBairitu = 1
+        mh.WorkLineCount = mh.LineCount
+    End Sub
+
+    Private Sub AddWall(f As KabeChk6.maincad, x1 As Integer, y1 As Integer, x2 As Integer, y2 As Integer)
+        Click(f, x1, y1)
+        Click(f, x2, y2)
+    End Sub
+
+    ' The rectangular floor tool (四角床, Case 29, read through the same hidden name): mode 0, WorkStyle 3.
+    Private Sub FloorTool()
+        mh.WorkSentakuSyile = 0 : mh.WorkStyle = 3 : mh.SutiNyurokuData(16) = 0 : mh.SutiNyurokuData(17) = 0
+        mh.WorkLineCount = mh.LineCount
+    End Sub
+
+    Private Function Rows(kind As Integer, floor As Integer) As Integer
+        Dim n = 0
+        For i = 1 To mh.LineCount
+            If CInt(mh.CadData(i, 0)) = kind And CInt(mh.CadData(i, 8)) = floor Then n += 1
+        Next
+        Return n
+    End Function
+
+    ' Runs action with every message box answered Yes. Harness.Answer = Yes reaches no box under
+    ' Mono: its Yes button carries no DialogResult (and its No button carries Cancel, so No can't
+    ' be answered), the box is closed and answers Cancel. The Yes button is clicked by its text,
+    ' and the Harness's own pass takes the first button without a DialogResult, the same one.
+    Private Sub AnsweringYes(action As Action)
+        Dim tm As New Timer With {.Interval = 5}
+        AddHandler tm.Tick, Sub()
+                                For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(b) b.GetType().Name = "MessageBoxForm").ToList()
+                                    Dim pick = box.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text = DialogResult.Yes.ToString())
+                                    If pick IsNot Nothing Then pick.PerformClick()
+                                Next
+                            End Sub
+        Harness.Answer = DialogResult.None
+        tm.Start()
+        Try
+            action()
+        Finally
+            tm.Dispose()
+            Harness.Answer = DialogResult.OK
+        End Try
+    End Sub
+
+    ' --- J10 drawing on a floor ---
+
+    <Fact>
+    Public Sub WallDrawnOnFloor1IsStoredAndUndoTakesItBack()
+        Ui(Sub()
+               Dim f = Floor1()
+               WallTool()
+               AddWall(f, 100, 100, 300, 100)
+               Assert.Equal(1, mh.LineCount)
+               Assert.Equal(4, CInt(mh.CadData(1, 0)))
+               Assert.Equal(1, CInt(mh.CadData(1, 8)))
+               Assert.NotEqual(CDbl(mh.CadData(1, 1)), CDbl(mh.CadData(1, 3)))
+               AddWall(f, 100, 200, 300, 200)
+               Assert.Equal(2, mh.LineCount)
+               Assert.True(f.ToolStrip戻る.Enabled)
+               f.戻るToolStripMenuItem.PerformClick()
+               Assert.Equal(1, mh.LineCount)
+               Assert.Equal(4, CInt(mh.CadData(1, 0)))
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AxisClickAddsAxisRow()
+        Ui(Sub()
+               Dim f = Floor1()
+               ' 通り芯入力 (Case 7) with the Y-direction tool (Case 42): mode 2, WorkStyle 21.
+               mh.WorkSentakuSyile = 2 : mh.WorkStyle = 21
+               Click(f, 200, 150)
+               Assert.Equal(1, mh.SinCount)
+               Assert.Equal(2, CInt(mh.SinData(1, 0)))
+               Assert.Equal(CDbl(mh.SinData(1, 2)), CDbl(mh.SinData(1, 4)))
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RectangularFloorIsStoredAsFourEdges()
+        Ui(Sub()
+               Dim f = Floor1()
+               FloorTool()
+               AddWall(f, 100, 100, 300, 250)
+               Assert.Equal(4, Rows(2, 1))
+               Assert.Equal(mh.Kaku4Count, CInt(mh.CadData(mh.LineCount, 9)))
+           End Sub)
+    End Sub
+
+    ' --- J11 bulk delete and copy ---
+
+    <Fact>
+    Public Sub DeleteAllWallsClearsWallsOfThisFloorOnly()
+        Ui(Sub()
+               Dim f = Floor1()
+               FloorTool()
+               AddWall(f, 100, 100, 300, 250)
+               WallTool()
+               AddWall(f, 100, 100, 300, 100)
+               mh.Kaisu = 2
+               AddWall(f, 100, 100, 300, 100)
+               mh.Kaisu = 1
+               AnsweringYes(Sub() f.耐力壁全削除ToolStripMenuItem.PerformClick())
+               Assert.Equal(0, Rows(4, 1))
+               Assert.Equal(1, Rows(4, 2))
+               Assert.Equal(4, Rows(2, 1))
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CopyToUpperFloorCopiesFloor1Walls()
+        Ui(Sub()
+               Dim f = Floor1()
+               WallTool()
+               AddWall(f, 100, 100, 300, 100)
+               AddWall(f, 100, 200, 300, 200)
+               AnsweringYes(Sub() f.全床壁柱上階複写ToolStripMenuItem.PerformClick())
+               Assert.Equal(2, Rows(4, 1))
+               Assert.Equal(2, Rows(4, 2))
+           End Sub)
+    End Sub
+
+    ' --- J12 attribute editing ---
+
+    <Fact>
+    Public Sub AttributeEditorWritesZoneBackAndClosesWithoutWriting()
+        Ui(Sub()
+               Dim f = Floor1()
+               ' A floor zone row picked in 床剛性 (mode 8).
+               mh.LineCount = 1 : mh.CadData(1, 0) = 14 : mh.CadData(1, 8) = 1 : mh.CadData(1, 5) = "A"
+               mh.WorkSentakuSyile = 8 : mh.WorkStyle = 6 : mh.WWorkLine = 1
+               f.属性編集ToolStripMenuItem.Enabled = True
+               f.属性編集ToolStripMenuItem.PerformClick()
+               Dim z = KabeChk6.My.MyProject.Forms.zokuseihensyu
+               Assert.True(z.Visible)
+               Assert.Equal("A", z.Text区画名称.Text)
+               z.Text区画名称.Text = "B"
+               z.Text区画面積.Text = "12.5"
+               z.Button設定.PerformClick()
+               Assert.False(z.Visible)
+               Assert.Equal("B", CStr(mh.CadData(1, 5)))
+               Assert.Equal(12.5, CDbl(mh.CadData(1, 10)))
+               f.属性編集ToolStripMenuItem.PerformClick()
+               z = KabeChk6.My.MyProject.Forms.zokuseihensyu
+               z.Text区画名称.Text = "C"
+               z.Button終了.PerformClick()
+               Assert.False(z.Visible)
+               Assert.Equal("B", CStr(mh.CadData(1, 5)))
+               Assert.True(f.ToolStrip1.Enabled)
+           End Sub)
+    End Sub
+
+    ' --- rules the jobs rest on ---
+
+    <Fact>
+    Public Sub OverlappingRectangleIsTakenBack()
+        Ui(Sub()
+               Dim f = Floor1()
+               mh.JuhukuUMUChk = True
+               FloorTool()
+               AddWall(f, 100, 100, 300, 250)
+               AnsweringYes(Sub() AddWall(f, 150, 150, 350, 300))
+               Assert.Equal(4, Rows(2, 1))
+               ' A rectangle apart from the first is stored without a question.
+               AddWall(f, 400, 100, 500, 250)
+               Assert.Equal(8, Rows(2, 1))
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ClickBesideAnAxisAddsNoSecondAxis()
+        Ui(Sub()
+               Dim f = Floor1()
+               mh.WorkSentakuSyile = 2 : mh.WorkStyle = 21
+               Click(f, 200, 150)
+               Click(f, 250, 150)
+               Assert.Equal(1, mh.SinCount)
+               Click(f, 250, 350)
+               Assert.Equal(2, mh.SinCount)
+           End Sub)
+    End Sub
+End Class
