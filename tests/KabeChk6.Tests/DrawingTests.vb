@@ -113,13 +113,16 @@ Public Class DrawingTests
     End Sub
 
     <Fact>
-    Public Sub RectangularFloorIsStoredAsFourEdges()
+    Public Sub RectangularFloorIsStoredAsFourEdgesAndUndoneTogether()
         Ui(Sub()
                Dim f = Floor1()
                FloorTool()
                AddWall(f, 100, 100, 300, 250)
                Assert.Equal(4, Rows(2, 1))
                Assert.Equal(mh.Kaku4Count, CInt(mh.CadData(mh.LineCount, 9)))
+               ' One undo takes back the four edges together.
+               f.戻るToolStripMenuItem.PerformClick()
+               Assert.Equal(0, mh.LineCount)
            End Sub)
     End Sub
 
