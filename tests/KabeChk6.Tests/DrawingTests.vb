@@ -218,4 +218,28 @@ Public Class DrawingTests
                Assert.Equal(2, mh.SinCount)
            End Sub)
     End Sub
+
+    <Fact>
+    Public Sub QuasiWallOverAWallIsRefusedOnlyWithOpenings()
+        Ui(Sub()
+               Dim f = Floor1()
+               WallTool()
+               AddWall(f, 100, 100, 300, 100)
+               ' 準耐力壁 (Case 10) with 準壁1 (Case 48): mode 9, WorkStyle 25.
+               mh.WorkSentakuSyile = 9 : mh.WorkStyle = 25
+               ' The first material of the quasi-wall dialog: its radio gives MenZai = case + 1 through
+               ' the hidden dispatch. The opening radios give Kaiko (掃出 2, 準耐 1).
+               mh.MenZai = 1
+               mh.Kaiko = 2
+               ' The drawing tolerance of the settings (KankyoSettei slot 41).
+               mh.SakuzuGosa = 5
+               AddWall(f, 100, 100, 300, 100)
+               Assert.Equal(1, mh.LineCount)
+               mh.Kaiko = 1
+               ' The row is stored, then tpa's late-bound Math call, whose member name is hidden, throws.
+               Assert.ThrowsAny(Of Exception)(Sub() AddWall(f, 100, 100, 300, 100))
+               Assert.Equal(2, mh.LineCount)
+               Assert.Equal(41, CInt(mh.CadData(2, 0)))
+           End Sub)
+    End Sub
 End Class
