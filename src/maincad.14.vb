@@ -1772,7 +1772,8 @@ NextFigure:
     ''' <summary>
     ''' Wall amounts of the bearing walls (CadData type 4) per storey (column 8, 1 to 3). A wall
     ''' whose ends share Y runs in X, one whose ends share X runs in Y; its amount is factor
-    ''' (column 5) × length, cut as Fix(factor × length × 10) / 100 as tpa does. The sums go to
+    ''' (column 9, where the drawing stores KabeBairitu) × length, cut as Fix(factor × length ×
+    ''' 10) / 100 as tpa does. The sums go to
     ''' SumKabeRyoX/Y and SumKabeRyoX1/Y1, the first moments to SumKabeKryoriX/Y, one row per wall
     ''' to KabeSyuturyokuData1-3X/Y with the columns tpa uses, then the centre of rigidity
     ''' (GosinX/Y), the torsion sums, the elastic radii, the eccentric distances and ratios and the
@@ -1801,7 +1802,7 @@ NextFigure:
         For i = 1 To mh.LineCount
             k = Val(mh.CadData(i, 8))
             If mh.CadData(i, 0) = 4 And k >= 1 And k <= 3 Then
-                f = Val(mh.CadData(i, 5))
+                f = Val(mh.CadData(i, 9))
                 If Val(mh.CadData(i, 2)) = Val(mh.CadData(i, 4)) Then
                     L = Math.Abs(Val(mh.CadData(i, 3)) - Val(mh.CadData(i, 1)))
                     r = Fix(f * L * 10) / 100
@@ -1820,7 +1821,7 @@ NextFigure:
                         n = mh.KabeMaisuDataX(k)
                         tbl(n, 0) = mh.CadData(i, 2)
                         tbl(n, 7) = mh.CadData(i, 1)
-                        tbl(n, 1) = mh.CadData(i, 5)
+                        tbl(n, 1) = mh.CadData(i, 9)
                         tbl(n, 2) = L
                         tbl(n, 3) = r
                         ipj = i
@@ -1846,7 +1847,7 @@ NextFigure:
                         n = mh.KabeMaisuDataY(k)
                         tbl(n, 0) = mh.CadData(i, 1)
                         tbl(n, 7) = mh.CadData(i, 2)
-                        tbl(n, 1) = mh.CadData(i, 5)
+                        tbl(n, 1) = mh.CadData(i, 9)
                         tbl(n, 2) = L
                         tbl(n, 3) = r
                         ipj = i
@@ -1870,7 +1871,7 @@ NextFigure:
         For i = 1 To mh.LineCount
             k = Val(mh.CadData(i, 8))
             If mh.CadData(i, 0) = 4 And k >= 1 And k <= 3 Then
-                f = Val(mh.CadData(i, 5))
+                f = Val(mh.CadData(i, 9))
                 If Val(mh.CadData(i, 2)) = Val(mh.CadData(i, 4)) Then
                     r = Fix(f * Math.Abs(Val(mh.CadData(i, 3)) - Val(mh.CadData(i, 1))) * 10) / 100
                     mh.SumKabeNejiriX(k) = mh.SumKabeNejiriX(k) + r * (Val(mh.CadData(i, 2)) - mh.GosinY(k)) ^ 2
