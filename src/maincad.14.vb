@@ -1647,7 +1647,8 @@ Partial Public Class maincad
     ''' (0 width, 1 depth, 4 area, 5 type) and its area to SumYukaMensekiB and SumYukaMenseki; a
     ''' floor also adds its first moment (area × centre in m) to SumNX/SumNY. A storey's totals are
     ''' also its share (the Sub arrays) in the storey below. The extent of each storey goes to
-    ''' MaxWidthX1..Y2, and tpg then places the centres of gravity.
+    ''' MaxWidthX1..Y2, each storey's own centre of gravity to JusinX/Y, and tpg then places the
+    ''' centres of gravity of the lower storeys.
     ''' </summary>
     Private Sub toy()
         Dim i, n, k, c, kind As Integer
@@ -1764,6 +1765,13 @@ NextFigure:
             mh.SumYukaMensekiSub(k) = mh.SumYukaMenseki(k)
             mh.SumNXSub(k) = mh.SumNX(k)
             mh.SumNYSub(k) = mh.SumNY(k)
+            ' A storey's own centre of gravity (mm), as tpg forms it; tpg redoes the lower storeys
+            ' of a two- or three-storey house with the storeys above.
+            mh.JusinX(k) = 0 : mh.JusinY(k) = 0
+            If mh.重床面積(k) > 0 Then
+                mh.JusinX(k) = Fix((mh.SumNX(k) * 1000) / mh.重床面積(k))
+                mh.JusinY(k) = Fix((mh.SumNY(k) * 1000) / mh.重床面積(k))
+            End If
         Next k
         mh.YukaMensekiSanteiCHK = True
         tpg()
