@@ -1,0 +1,190 @@
+Imports System.Drawing.Printing
+Imports ma
+
+' J17 weights and column load, J19 mat foundation, J20 print preview, and the rules they rest on.
+Public Class WeightPrintTests
+
+    ' Shows the tab pages that hold c, so that its PerformClick reaches the handler.
+    Private Shared Sub Reveal(c As Control)
+        Dim p = c.Parent
+        While p IsNot Nothing
+            If TypeOf p Is TabPage Then CType(p.Parent, TabControl).SelectedTab = CType(p, TabPage)
+            p = p.Parent
+        End While
+    End Sub
+
+    Private Shared Function Fresh() As KabeChk6.maincad
+        ' The window as the program leaves it after start (its Load ran FileNew); each test sets
+        ' the inputs it reads.
+        Dim f = MainWindow()
+        Harness.Answer = DialogResult.OK
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub ColumnLoadAndBuildingWeight()
+        Ui(Sub()
+               Dim f = Fresh()
+               ' Column load page: wall loads per floor from the perimeter, height and openings.
+               mh.Kaidate = 0 : mh.屋根軒勾配Chk = False : mh.計算ツールChk = True
+               f.Text柱負担Z.Text = "1"
+               f.Text柱負担外壁荷重.Text = "500" : f.Text柱負担外壁開口率.Text = "20"
+               f.Text柱負担１階階高.Text = "2.8" : f.Text柱負担１階短辺.Text = "6" : f.Text柱負担１階長辺.Text = "8"
+               f.Text柱負担内壁荷重.Text = "200"
+               Reveal(f.Button柱負担計算1)
+               f.Button柱負担計算1.PerformClick()
+               ' 500 * (6*2*2.8 + 8*2*2.8) * 0.8 / 48 = 653.3, up to the next 10.
+               Assert.Equal("660", f.Label柱負担外壁荷重１階.Text)
+               ' 200 * 2.8 / 2.8 = 200.
+               Assert.Equal("200", f.Label柱負担内壁荷重１階.Text)
+
+               ' Simple building weight: roof area times the sum of the roof loads, then the total.
+               f.Text簡Ｒ屋根面積.Text = "50" : f.Text簡Ｒ小屋面積.Text = "10"
+               f.Text簡Ｒ小屋荷重.Text = "0.5" : f.Text簡Ｒ小屋長積載.Text = "0.1"
+               f.Text簡Ｒ屋根荷重.Text = "0.98" : f.Text簡Ｒ太陽荷重.Text = "0.2"
+               f.Text簡Ｒ断熱荷重.Text = "0.05" : f.Text簡Ｒ積雪荷重.Text = ""
+               f.Label簡２壁重量.Text = "" : f.Label簡２床長重量.Text = "" : f.Text簡軒上壁面積12.Text = ""
+               f.Text簡ベタ基礎立上り重量計.Text = "10"
+               Reveal(f.Button簡Ｒ屋根重量計算)
+               f.Button簡Ｒ屋根重量計算.PerformClick()
+               ' Roof (0.98 + 0.2 + 0.05) * 50 = 61.5 kN, attic (0.5 + 0.1) * 10 = 6 kN; the storey
+               ' weight is their sum and the total adds the slab upstands.
+               Assert.Equal(61.5, Val(f.Label簡Ｒ屋根重量.Text), 3)
+               Assert.Equal(6.0, Val(f.Label簡Ｒ小屋長重量.Text), 3)
+               Assert.Equal(67.5, Val(f.Text簡地耐力重量1.Text), 3)
+               Assert.Equal(77.5, Val(f.Text簡地耐力重量0.Text), 3)
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub MatFoundationHorizontalLoad()
+        Ui(Sub()
+               Dim f = Fresh()
+               f.Radio建物重量1.Checked = False
+               f.Check布基礎概算.Checked = True
+               f.Check布基礎概算.Checked = False
+               f.ベタ基礎ToolStripMenuItem.PerformClick()
+               Dim b = KabeChk6.My.MyProject.Forms.betakiso
+               Try
+                   Assert.True(b.Visible)
+                   Assert.False(f.TabControl1.Enabled)
+                   b.Radio水平階数1.Checked = True
+                   b.Text水平スラブL11.Text = "3" : b.Text水平スラブL12.Text = "4"
+                   b.Button水平スラブZ計算.PerformClick()
+                   b.Text水平建物h0.Text = "0.5" : b.Text水平建物h1.Text = "0.1"
+                   b.Text水平建物h2.Text = "2.9" : b.Text水平建物h4.Text = "1"
+                   b.Button高さ設定.PerformClick()
+                   b.Text地震軒Qe.Text = "10"
+                   b.Button地震時計算.PerformClick()
+                   ' Z1 = 3 * 4^2 / 6 = 8, Z2 = 4 * 3^2 / 6 = 6; M = Qe * (0.5+0.1+2.9) = 35.
+                   Assert.Equal(35.0, Val(b.Label地震ΣM.Text), 3)
+                   ' Wh = M / Z rounded up to 0.01: 35/8 = 4.375 -> 4.38, 35/6 = 5.833 -> 5.84.
+                   Assert.Equal(4.38, Val(b.Label地震張Whe1.Text), 3)
+                   Assert.Equal(5.84, Val(b.Label地震桁Whe2.Text), 3)
+               Finally
+                   b.Close()
+               End Try
+           End Sub)
+    End Sub
+
+    ' The New job's FileNew stops for want of a hidden value (CallByName(sender, ml.kff) in a grid
+    ' radio's handler) before it clears HozonCHK and its mirrors, so the print gate refuses here.
+    Private Shared Function Printable() As KabeChk6.maincad
+        Dim f = Fresh()
+        If KabeChk6.My.MyProject.Forms.insatu.Visible Then KabeChk6.My.MyProject.Forms.insatu.Close()
+        f.Text工事名称.Text = "t"
+        f.Label地震１階.Text = "1"
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub PrintPreviewDrawsPages()
+        Ui(Sub()
+               Dim f = Printable()
+               ' The gates hold (see Printable): open the report form as the print job ends.
+               Dim p = KabeChk6.My.MyProject.Forms.insatu
+               p.Show()
+               p.Check表紙.Checked = True
+               ' No printer can exist here: the preview refuses for want of one, so the pages are
+               ' drawn by raising PrintDocument1's events on a bitmap.
+               p.Buttonプレビュー.PerformClick()
+               Dim doc = p.PrintDocument1
+               Invoke(p, "印刷開始", doc, New PrintEventArgs())
+               Dim pages = 0, drawn = 0
+               Dim more = True
+               While more AndAlso pages < 20
+                   Using bmp As New Bitmap(827, 1169), g = Graphics.FromImage(bmp)
+                       g.Clear(Color.White)
+                       Dim e As New PrintPageEventArgs(g, New Rectangle(50, 50, 727, 1069), New Rectangle(0, 0, 827, 1169), doc.DefaultPageSettings)
+                       Invoke(p, "PrintDocument1_PrintPage", doc, e)
+                       pages += 1
+                       more = e.HasMorePages
+                       If Inked(bmp) Then drawn += 1
+                   End Using
+               End While
+               p.Close()
+               Assert.True(pages >= 1)
+               Assert.Equal(pages, drawn)
+           End Sub)
+    End Sub
+
+    Private Shared Function Inked(bmp As Bitmap) As Boolean
+        For x = 0 To bmp.Width - 1 Step 2
+            For y = 0 To bmp.Height - 1 Step 2
+                If bmp.GetPixel(x, y).ToArgb() <> Color.White.ToArgb() Then Return True
+            Next
+        Next
+        Return False
+    End Function
+
+    ' Rules: the print gates, the snow load and the eaves/slope roof load.
+
+    <Fact>
+    Public Sub PrintIsRefusedWithoutTrialFlagOrWhileUnsaved()
+        Ui(Sub()
+               Dim f = Printable()
+               Dim before = mh.体験版Chk
+               Try
+                   mh.体験版Chk = False
+                   f.印刷ToolStripMenuItem.PerformClick()
+                   Assert.False(KabeChk6.My.MyProject.Forms.insatu.Visible)
+                   ' The trial flag set as the code requires: HozonCHK (still set, see Printable)
+                   ' refuses on its own.
+                   mh.体験版Chk = True
+                   Assert.True(mh.HozonCHK)
+                   f.印刷ToolStripMenuItem.PerformClick()
+                   Assert.False(KabeChk6.My.MyProject.Forms.insatu.Visible)
+                   Assert.False(f.Panel印刷.Visible)
+               Finally
+                   mh.体験版Chk = before
+               End Try
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SnowAndRoofLoadsFollowDepthEavesAndSlope()
+        Ui(Sub()
+               Dim f = Fresh()
+               f.Radio積雪有.Checked = True
+               f.Text積雪厚.Text = "1.3" : f.Text積雪単位荷重.Text = "20"
+               Reveal(f.Button屋根積雪計算1)
+               f.Button屋根積雪計算1.PerformClick()
+               ' 1.3 m * 20 * 0.35 / 10 = 0.91 kN/m2.
+               Assert.Equal(0.91, Val(f.Text屋根仕上重量15.Text), 3)
+
+               mh.Kaidate = 0 : mh.屋根軒勾配Chk = True
+               f.Text柱負担Z.Text = "1"
+               f.Text柱負担１階短辺.Text = "6" : f.Text柱負担１階長辺.Text = "8"
+               f.Text建物軒出.Text = "0" : f.Text建物屋根勾配.Text = "4"
+               f.Check屋根面積割増補正.Checked = False
+               f.Combo柱負担屋根仕様.Text = "重い屋根（セメント瓦・陶器瓦類）"
+               Reveal(f.Button柱負担計算1)
+               f.Button柱負担計算1.PerformClick()
+               ' Slope 4 in 10: sqrt(116)/10 = 1.0770 -> 1.077.
+               Assert.Equal("1.077", f.Label屋根面積割増係数.Text)
+               ' Heavy roof 740 * 1.077 = 796.98 -> up to the next 10: 800.
+               Assert.Equal(800.0, Val(f.Text柱負担屋根荷重.Text), 3)
+               mh.屋根軒勾配Chk = False
+           End Sub)
+    End Sub
+End Class
