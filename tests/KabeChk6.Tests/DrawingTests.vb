@@ -37,7 +37,8 @@ Public Class DrawingTests
         mh.WorkLineCount = mh.LineCount
     End Sub
 
-    Private Sub AddWall(f As KabeChk6.maincad, x1 As Integer, y1 As Integer, x2 As Integer, y2 As Integer)
+    ' A figure drawn by two clicks (walls, quasi-walls, rectangles): one point, then the other.
+    Private Sub TwoClicks(f As KabeChk6.maincad, x1 As Integer, y1 As Integer, x2 As Integer, y2 As Integer)
         Click(f, x1, y1)
         Click(f, x2, y2)
     End Sub
@@ -85,12 +86,12 @@ Public Class DrawingTests
         Ui(Sub()
                Dim f = Floor1()
                WallTool()
-               AddWall(f, 100, 100, 300, 100)
+               TwoClicks(f, 100, 100, 300, 100)
                Assert.Equal(1, mh.LineCount)
                Assert.Equal(4, CInt(mh.CadData(1, 0)))
                Assert.Equal(1, CInt(mh.CadData(1, 8)))
                Assert.NotEqual(CDbl(mh.CadData(1, 1)), CDbl(mh.CadData(1, 3)))
-               AddWall(f, 100, 200, 300, 200)
+               TwoClicks(f, 100, 200, 300, 200)
                Assert.Equal(2, mh.LineCount)
                Assert.True(f.ToolStrip戻る.Enabled)
                f.戻るToolStripMenuItem.PerformClick()
@@ -117,7 +118,7 @@ Public Class DrawingTests
         Ui(Sub()
                Dim f = Floor1()
                FloorTool()
-               AddWall(f, 100, 100, 300, 250)
+               TwoClicks(f, 100, 100, 300, 250)
                Assert.Equal(4, Rows(2, 1))
                Assert.Equal(mh.Kaku4Count, CInt(mh.CadData(mh.LineCount, 9)))
                ' One undo takes back the four edges together.
@@ -133,11 +134,11 @@ Public Class DrawingTests
         Ui(Sub()
                Dim f = Floor1()
                FloorTool()
-               AddWall(f, 100, 100, 300, 250)
+               TwoClicks(f, 100, 100, 300, 250)
                WallTool()
-               AddWall(f, 100, 100, 300, 100)
+               TwoClicks(f, 100, 100, 300, 100)
                mh.Kaisu = 2
-               AddWall(f, 100, 100, 300, 100)
+               TwoClicks(f, 100, 100, 300, 100)
                mh.Kaisu = 1
                AnsweringYes(Sub() f.耐力壁全削除ToolStripMenuItem.PerformClick())
                Assert.Equal(0, Rows(4, 1))
@@ -151,8 +152,8 @@ Public Class DrawingTests
         Ui(Sub()
                Dim f = Floor1()
                WallTool()
-               AddWall(f, 100, 100, 300, 100)
-               AddWall(f, 100, 200, 300, 200)
+               TwoClicks(f, 100, 100, 300, 100)
+               TwoClicks(f, 100, 200, 300, 200)
                AnsweringYes(Sub() f.全床壁柱上階複写ToolStripMenuItem.PerformClick())
                Assert.Equal(2, Rows(4, 1))
                Assert.Equal(2, Rows(4, 2))
@@ -197,11 +198,11 @@ Public Class DrawingTests
                Dim f = Floor1()
                mh.JuhukuUMUChk = True
                FloorTool()
-               AddWall(f, 100, 100, 300, 250)
-               AnsweringYes(Sub() AddWall(f, 150, 150, 350, 300))
+               TwoClicks(f, 100, 100, 300, 250)
+               AnsweringYes(Sub() TwoClicks(f, 150, 150, 350, 300))
                Assert.Equal(4, Rows(2, 1))
                ' A rectangle apart from the first is stored without a question.
-               AddWall(f, 400, 100, 500, 250)
+               TwoClicks(f, 400, 100, 500, 250)
                Assert.Equal(8, Rows(2, 1))
            End Sub)
     End Sub
@@ -224,7 +225,7 @@ Public Class DrawingTests
         Ui(Sub()
                Dim f = Floor1()
                WallTool()
-               AddWall(f, 100, 100, 300, 100)
+               TwoClicks(f, 100, 100, 300, 100)
                ' 準耐力壁 (Case 10) with 準壁1 (Case 48): mode 9, WorkStyle 25.
                mh.WorkSentakuSyile = 9 : mh.WorkStyle = 25
                ' The first material of the quasi-wall dialog: its radio gives MenZai = case + 1 through
@@ -233,11 +234,11 @@ Public Class DrawingTests
                mh.Kaiko = 2
                ' The drawing tolerance of the settings (KankyoSettei slot 41).
                mh.SakuzuGosa = 5
-               AddWall(f, 100, 100, 300, 100)
+               TwoClicks(f, 100, 100, 300, 100)
                Assert.Equal(1, mh.LineCount)
                mh.Kaiko = 1
                ' The row is stored, then tpa's late-bound Math call, whose member name is hidden, throws.
-               Assert.ThrowsAny(Of Exception)(Sub() AddWall(f, 100, 100, 300, 100))
+               Assert.ThrowsAny(Of Exception)(Sub() TwoClicks(f, 100, 100, 300, 100))
                Assert.Equal(2, mh.LineCount)
                Assert.Equal(41, CInt(mh.CadData(2, 0)))
            End Sub)
