@@ -42,7 +42,7 @@ Public Module Harness
     Private Sub AnswerDialogs(sender As Object, e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If f.GetType().Name <> "MessageBoxForm" Then Continue For
-            Dim pick = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.DialogResult = Answer)
+            Dim pick = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.DialogResult = Answer OrElse b.Text = Answer.ToString())
             If pick IsNot Nothing Then pick.PerformClick() Else f.Close()
         Next
     End Sub
