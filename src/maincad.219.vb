@@ -145,6 +145,19 @@ Partial Public Class maincad
                          ml.ª,
                          MessageBoxButtons.OK,
                          MessageBoxIcon.Exclamation)
+                            Me.ファイルToolStripMenuItem.Enabled = True
+                            Me.読込履歴ToolStripMenuItem.Enabled = True
+                            Me.編集ToolStripMenuItem.Enabled = True
+                            Me.通り芯編集ToolStripMenuItem.Enabled = True
+                            Me.表示ToolStripMenuItem.Enabled = True
+                            Me.印刷ToolStripMenuItem.Enabled = True
+                            Me.環境設定ToolStripMenuItem.Enabled = True
+                            Me.ヘルプToolStripMenuItem.Enabled = True
+                            Me.GroupBox1.Enabled = True
+                            Me.GroupBox2.Enabled = True
+                            Me.ToolStrip1.Enabled = True
+                            Me.main_bord.Enabled = True
+                            Me.TabControl1.Enabled = True
                             Exit Sub
                         End If
                         If mh.HAYAIMONOGATI Then
