@@ -12,7 +12,7 @@ Public Class FileJobTests
 
     ' Mono's message boxes give their Yes button no DialogResult (None): that answer makes
     ' Harness press it.
-    Private Const Yes As DialogResult = DialogResult.None
+    Friend Const Yes As DialogResult = DialogResult.None
 
     ' Starts from a new project, as 新規作成 leaves it.
     Friend Shared Function Fresh() As KabeChk6.maincad

@@ -56,4 +56,22 @@ Partial Public Class RuleTests
                Assert.True(CBool(GetField(f, "iqv")))
            End Sub)
     End Sub
+
+    ' Opening from the history a file of a type the loaders don't read: it is refused and the
+    ' window it locked for the load is given back.
+    <Fact>
+    Public Sub HistoryOpenOfAnUnknownFileGivesTheWindowBack()
+        Ui(Sub()
+               Dim f = FileJobTests.Fresh()
+               Dim file = Path.Combine(Path.GetTempPath(), "KabeChk6History.txt")
+               IO.File.WriteAllText(file, "x")
+               mh.KOJIFOLDA(0) = file
+               Harness.Answer = FileJobTests.Yes
+               Invoke(f, "読込履歴項目_MouseUp", f.読込履歴01ToolStripMenuItem, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+               Harness.Answer = DialogResult.OK
+               Assert.True(f.ファイルToolStripMenuItem.Enabled)
+               Assert.True(f.ToolStrip1.Enabled)
+               Assert.True(f.TabControl1.Enabled)
+           End Sub)
+    End Sub
 End Class
