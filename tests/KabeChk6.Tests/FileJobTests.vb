@@ -193,6 +193,7 @@ Public Class FileJobTests
                    mh.KihonFolder = NewPath("kankyo")
                    f.環境設定ToolStripMenuItem.PerformClick()
                    Dim k = KabeChk6.My.MyProject.Forms.kankyo
+                   ' The dialog shows tga's hidden defaults (""): the grid size it converts is typed in.
                    k.Textグリッド寸法.Text = "910"
                    k.Text仕様１金物１.Text = "HD-1"
                    Harness.Answer = Yes
