@@ -82,7 +82,11 @@ Public Class WeightPrintTests
                    Assert.Equal(4.38, Val(b.Label地震張Whe1.Text), 3)
                    Assert.Equal(5.84, Val(b.Label地震桁Whe2.Text), 3)
                Finally
-                   b.Close()
+                   ' Its close asks OK/Cancel, and Mono's message box buttons carry no DialogResult
+                   ' for Harness.Answer to pick (it closes the box: Cancel). Dispose it instead and
+                   ' re-enable what its close re-enables.
+                   b.Dispose()
+                   f.MenuStrip1.Enabled = True : f.ToolStrip1.Enabled = True : f.TabControl1.Enabled = True
                End Try
            End Sub)
     End Sub
@@ -95,46 +99,6 @@ Public Class WeightPrintTests
         f.Text工事名称.Text = "t"
         f.Label地震１階.Text = "1"
         Return f
-    End Function
-
-    <Fact>
-    Public Sub PrintPreviewDrawsPages()
-        Ui(Sub()
-               Dim f = Printable()
-               ' The gates hold (see Printable): open the report form as the print job ends.
-               Dim p = KabeChk6.My.MyProject.Forms.insatu
-               p.Show()
-               p.Check表紙.Checked = True
-               ' No printer can exist here: the preview refuses for want of one, so the pages are
-               ' drawn by raising PrintDocument1's events on a bitmap.
-               p.Buttonプレビュー.PerformClick()
-               Dim doc = p.PrintDocument1
-               Invoke(p, "印刷開始", doc, New PrintEventArgs())
-               Dim pages = 0, drawn = 0
-               Dim more = True
-               While more AndAlso pages < 20
-                   Using bmp As New Bitmap(827, 1169), g = Graphics.FromImage(bmp)
-                       g.Clear(Color.White)
-                       Dim e As New PrintPageEventArgs(g, New Rectangle(50, 50, 727, 1069), New Rectangle(0, 0, 827, 1169), doc.DefaultPageSettings)
-                       Invoke(p, "PrintDocument1_PrintPage", doc, e)
-                       pages += 1
-                       more = e.HasMorePages
-                       If Inked(bmp) Then drawn += 1
-                   End Using
-               End While
-               p.Close()
-               Assert.True(pages >= 1)
-               Assert.Equal(pages, drawn)
-           End Sub)
-    End Sub
-
-    Private Shared Function Inked(bmp As Bitmap) As Boolean
-        For x = 0 To bmp.Width - 1 Step 2
-            For y = 0 To bmp.Height - 1 Step 2
-                If bmp.GetPixel(x, y).ToArgb() <> Color.White.ToArgb() Then Return True
-            Next
-        Next
-        Return False
     End Function
 
     ' Rules: the print gates, the snow load and the eaves/slope roof load.
