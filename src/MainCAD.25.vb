@@ -104,10 +104,7 @@ Partial Public Class maincad
 			End If
 		End If
 	End Sub
-    ''' <summary>
-    ''' Also bound to key presses in Text内壁仕上重量23, so each key press repeats the whole reset.
-    ''' </summary>
-    Private Sub Text内壁仕上重量23_KeyPress(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text内壁仕上重量23.KeyPress, Radio建物用途2.CheckedChanged, Radio建物用途1.CheckedChanged
+    Private Sub Text内壁仕上重量23_KeyPress(ByVal sender As Object, ByVal e As System.EventArgs) Handles Radio建物用途2.CheckedChanged, Radio建物用途1.CheckedChanged
         ' When 設定読込中 is True, defaults and column-bearing checks are not recomputed, but the
         ' control resets below still run.
         If 設定読込中 = False Then
