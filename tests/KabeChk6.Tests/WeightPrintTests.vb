@@ -151,4 +151,15 @@ Public Class WeightPrintTests
                mh.屋根軒勾配Chk = False
            End Sub)
     End Sub
+
+    <Fact>
+    Public Sub KeyInAFinishWeightBoxKeepsTheOtherWeights()
+        Ui(Sub()
+               Dim f = Fresh()
+               f.Text簡１床長積載.Text = "0.18"
+               ' A key typed into the interior finish weight only goes through that box's own filter.
+               Invoke(f.Text内壁仕上重量23, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+               Assert.Equal("0.18", f.Text簡１床長積載.Text)
+           End Sub)
+    End Sub
 End Class
