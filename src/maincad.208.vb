@@ -10,11 +10,7 @@ Partial Public Class maincad
 #End Region
 
 #Region "プレビュー"
-    ''' <summary>
-    ''' This also handles KeyPress on Text柱負担１階壁量, so any key typed in that box restores the menus
-    ''' the same way the 戻る button does.
-    ''' </summary>
-    Private Sub プレビュー12(sender As System.Object, e As System.EventArgs) Handles Button戻る.Click, Text柱負担１階壁量.KeyPress
+    Private Sub プレビュー12(sender As System.Object, e As System.EventArgs) Handles Button戻る.Click
         Dim STR1 As String = ""
         'Mainメニューを復活
         Panel印刷.Visible = False
