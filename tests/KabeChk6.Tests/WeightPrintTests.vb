@@ -153,13 +153,18 @@ Public Class WeightPrintTests
     End Sub
 
     <Fact>
-    Public Sub KeyInAFinishWeightBoxKeepsTheOtherWeights()
+    Public Sub KeyInAWeightBoxRunsOnlyItsOwnFilter()
         Ui(Sub()
                Dim f = Fresh()
                f.Text簡１床長積載.Text = "0.18"
                ' A key typed into the interior finish weight only goes through that box's own filter.
                Invoke(f.Text内壁仕上重量23, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
                Assert.Equal("0.18", f.Text簡１床長積載.Text)
+               ' Nor does a key in the column-load wall box close the print panel as its 戻る does.
+               f.Panel印刷.Visible = True
+               Invoke(f.Text柱負担１階壁量, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+               Assert.True(f.Panel印刷.Visible)
+               f.Panel印刷.Visible = False
            End Sub)
     End Sub
 End Class
