@@ -1,7 +1,6 @@
-Imports System.Drawing.Printing
 Imports ma
 
-' J17 weights and column load, J19 mat foundation, J20 print preview, and the rules they rest on.
+' J17 weights and column load, J19 mat foundation, J20 print gates, and the rules they rest on.
 Public Class WeightPrintTests
 
     ' Shows the tab pages that hold c, so that its PerformClick reaches the handler.
@@ -14,8 +13,8 @@ Public Class WeightPrintTests
     End Sub
 
     Private Shared Function Fresh() As KabeChk6.maincad
-        ' The window as the program leaves it after start (its Load ran FileNew); each test sets
-        ' the inputs it reads.
+        ' The window as the program leaves it after start (its FileNew stops early, see Printable);
+        ' each test sets the inputs it reads.
         Dim f = MainWindow()
         Harness.Answer = DialogResult.OK
         Return f
