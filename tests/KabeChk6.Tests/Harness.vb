@@ -8,6 +8,7 @@ Public Module Harness
     Public Answer As DialogResult = DialogResult.OK
     Private uiThread As Thread
     Private host As Form
+    Private windowFailure As Exception
 
     Public Sub Ui(action As Action)
         If uiThread Is Nothing Then StartThread()
@@ -19,12 +20,18 @@ Public Module Harness
                                        failure = ex
                                    End Try
                                End Sub))
+        If failure Is Nothing Then failure = windowFailure
+        windowFailure = Nothing
         If failure IsNot Nothing Then Throw New TargetInvocationException(failure)
     End Sub
 
     Private Sub StartThread()
         Dim ready As New ManualResetEvent(False)
         uiThread = New Thread(Sub()
+                                  ' An exception in a window message fails the test that raised it
+                                  ' (unhandled, Mono would close every window).
+                                  Application.SetUnhandledExceptionMode(UnhandledExceptionMode.CatchException)
+                                  AddHandler Application.ThreadException, Sub(s, e) windowFailure = e.Exception
                                   host = New Form()
                                   Dim handle = host.Handle
                                   Dim closer As New System.Windows.Forms.Timer() With {.Interval = 100}
