@@ -191,6 +191,13 @@ Public Class FileJobTests
                Dim keep = mh.KihonFolder
                Try
                    mh.KihonFolder = NewPath("kankyo")
+                   ' A settings file holds a number in every slot the dialog reads; tga's defaults are hidden values ("").
+                   For i = 0 To mh.KankyoSettei.Length - 1
+                       If String.IsNullOrEmpty(mh.KankyoSettei(i)) Then mh.KankyoSettei(i) = "0"
+                   Next
+                   Dim size = f.Size
+                   Invoke(f, "tgb")
+                   f.Size = size
                    f.環境設定ToolStripMenuItem.PerformClick()
                    Dim k = KabeChk6.My.MyProject.Forms.kankyo
                    ' The dialog shows tga's hidden defaults (""): the grid size it converts is typed in.
