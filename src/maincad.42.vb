@@ -17,10 +17,9 @@ Partial Public Class maincad
         Dim n As Integer
         Dim i As Integer
         Dim j As Integer
-        ' The case number comes from the sender's Text, so each menu item's text must hold its
-        ' number from 1 to 7. Text outside that range skips every case but still runs the steps
-        ' after End Select.
-        Select Case sender.Text
+        ' The case number comes from the sender's Tag, 1 to 7 for the seven menu items. A Tag
+        ' outside that range skips every case but still runs the steps after End Select.
+        Select Case sender.Tag
             Case 1
                 If MessageBox.Show(ml.Msg0327, ml.Msg089, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
                 ' The confirmation is shown before this check, so the user is asked even when

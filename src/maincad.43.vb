@@ -269,9 +269,9 @@ Partial Public Class maincad
 
         Dim i As Integer
         Dim j As Integer
-        ' With Option Strict Off the menu text is compared as a number: 1 runs the 50 mm rule and
-        ' 2 the 100 mm rule; any other number matches neither case and only turns undo off.
-        Select Case sender.Text
+        ' The menu item's Tag picks the rule: 1 runs the 50 mm rule and 2 the 100 mm rule; any
+        ' other value matches neither case and only turns undo off.
+        Select Case sender.Tag
             Case 1
                 ' The plan is redrawn with KabeSiyoHyoji = 1 and the brace panel shown before the
                 ' question, so the user decides while looking at that view.

@@ -30,7 +30,7 @@ Partial Public Class maincad
 
     Private Sub 斜め壁表示ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 標準壁表示ToolStripMenuItem.Click, 斜め壁表示ToolStripMenuItem.Click
 
-        Select Case sender.Name
+        Select Case sender.Tag
             Case Is = 1
                 KabeSiyoHyoji = 0
                 Call tel()
@@ -243,7 +243,7 @@ Partial Public Class maincad
 
     Private Sub 金物平面表示ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 金物Ｎ値平面表示ToolStripMenuItem.Click, 金物い平面表示無ToolStripMenuItem.Click, 金物平面表示ToolStripMenuItem.Click, 金物数量一覧ToolStripMenuItem.Click
 
-        Select Case sender.Name
+        Select Case sender.Tag
             Case Is = 1
                 ' Turning the parent off also unchecks and disables the two sub-options and the
                 ' quantity list, so they cannot stay active without it. KanaHyojiCHK goes to 3.
@@ -318,7 +318,7 @@ Partial Public Class maincad
 
     Private Sub 一般表示ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 一般表示ToolStripMenuItem.Click, 一般バックデータ表示ToolStripMenuItem.Click, バックデータ表示ToolStripMenuItem.Click
 
-        Select Case sender.Name
+        Select Case sender.Tag
             Case Is = 1
                 ' The three items act as one radio group, and only work modes 0, 1, 3, 6 and 9
                 ' accept them. Clicking the checked item still redraws.
