@@ -1687,4 +1687,16 @@ Label_END:
         End Try
     End Sub
 #End Region
+
+    ''' <summary>
+    ''' 接合金物再計算: runs the joint calculation again (tok, tmq for two storeys, tpc) as the joint
+    ''' view's entry runs it (ToolStrip概要_Click, case 19), and redraws the plan.
+    ''' </summary>
+    Private Sub 接合金物再計算ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 接合金物再計算ToolStripMenuItem.Click
+        mh.TairyokuKabekaisu = mh.Kaisu
+        Call tok()
+        If mh.Kaidate = 1 Then Call tmq()
+        Call tpc()
+        Call GamenSaihyoji()
+    End Sub
 End Class

@@ -10,12 +10,13 @@ Partial Public Class maincad
     '-----------------------------------------------------
     '原点移動：全ＤＡＴＡ・表示階
     ''' <summary>
-    ''' Opens zokuseihensyu1 for the origin move (FromZokuseiHensyu1 = 1). GentenIDOALL moves every
+    ''' Opens zokuseihensyu1 for the origin move (FromZokuseiHensyu1 = 1), from 原点移動 and from
+    ''' データ２点移動 (全ＤＡＴＡ２, 表示階２) alike. GentenIDOALL moves every
     ''' floor when GenTenIDO_AllCHK is set and floor Kaisu only otherwise. The dialog enables the
     ''' menus and the board again when it closes.
     ''' </summary>
-    Private Sub 全ＤＡＴＡToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 全ＤＡＴＡToolStripMenuItem.Click, 表示階ToolStripMenuItem.Click
-        GenTenIDO_AllCHK = (sender Is 全ＤＡＴＡToolStripMenuItem)
+    Private Sub 全ＤＡＴＡToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 全ＤＡＴＡToolStripMenuItem.Click, 表示階ToolStripMenuItem.Click, 全ＤＡＴＡ２ToolStripMenuItem1.Click, 表示階２ToolStripMenuItem.Click
+        GenTenIDO_AllCHK = (sender Is 全ＤＡＴＡToolStripMenuItem Or sender Is 全ＤＡＴＡ２ToolStripMenuItem1)
         ファイルToolStripMenuItem.Enabled = False
         読込履歴ToolStripMenuItem.Enabled = False
         編集ToolStripMenuItem.Enabled = False
