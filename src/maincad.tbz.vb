@@ -5269,11 +5269,13 @@ Partial Public Class maincad
         '
         Me.標準壁表示ToolStripMenuItem.Name = "標準壁表示ToolStripMenuItem"
         Me.標準壁表示ToolStripMenuItem.Text = "標準壁表示"
+        Me.標準壁表示ToolStripMenuItem.Tag = "1"
         '
         '斜め壁表示ToolStripMenuItem
         '
         Me.斜め壁表示ToolStripMenuItem.Name = "斜め壁表示ToolStripMenuItem"
         Me.斜め壁表示ToolStripMenuItem.Text = "斜め壁表示"
+        Me.斜め壁表示ToolStripMenuItem.Tag = "2"
         '
         'ToolStripSeparator28
         '
@@ -5307,21 +5309,25 @@ Partial Public Class maincad
         '
         Me.金物平面表示ToolStripMenuItem.Name = "金物平面表示ToolStripMenuItem"
         Me.金物平面表示ToolStripMenuItem.Text = "金物平面表示"
+        Me.金物平面表示ToolStripMenuItem.Tag = "1"
         '
         '金物Ｎ値平面表示ToolStripMenuItem
         '
         Me.金物Ｎ値平面表示ToolStripMenuItem.Name = "金物Ｎ値平面表示ToolStripMenuItem"
         Me.金物Ｎ値平面表示ToolStripMenuItem.Text = "金物Ｎ値平面表示"
+        Me.金物Ｎ値平面表示ToolStripMenuItem.Tag = "2"
         '
         '金物い平面表示無ToolStripMenuItem
         '
         Me.金物い平面表示無ToolStripMenuItem.Name = "金物い平面表示無ToolStripMenuItem"
         Me.金物い平面表示無ToolStripMenuItem.Text = "金物い平面表示無"
+        Me.金物い平面表示無ToolStripMenuItem.Tag = "3"
         '
         '金物数量一覧ToolStripMenuItem
         '
         Me.金物数量一覧ToolStripMenuItem.Name = "金物数量一覧ToolStripMenuItem"
         Me.金物数量一覧ToolStripMenuItem.Text = "金物数量一覧"
+        Me.金物数量一覧ToolStripMenuItem.Tag = "4"
         '
         'ToolStripSeparator30
         '
@@ -5331,16 +5337,19 @@ Partial Public Class maincad
         '
         Me.一般表示ToolStripMenuItem.Name = "一般表示ToolStripMenuItem"
         Me.一般表示ToolStripMenuItem.Text = "一般表示"
+        Me.一般表示ToolStripMenuItem.Tag = "1"
         '
         '一般バックデータ表示ToolStripMenuItem
         '
         Me.一般バックデータ表示ToolStripMenuItem.Name = "一般バックデータ表示ToolStripMenuItem"
         Me.一般バックデータ表示ToolStripMenuItem.Text = "一般バックデータ表示"
+        Me.一般バックデータ表示ToolStripMenuItem.Tag = "2"
         '
         'バックデータ表示ToolStripMenuItem
         '
         Me.バックデータ表示ToolStripMenuItem.Name = "バックデータ表示ToolStripMenuItem"
         Me.バックデータ表示ToolStripMenuItem.Text = "バックデータ表示"
+        Me.バックデータ表示ToolStripMenuItem.Tag = "3"
         '
         'ToolStripSeparator31
         '
