@@ -4851,7 +4851,7 @@ Partial Public Class maincad
         '
         'ファイルToolStripMenuItem
         '
-        Me.ファイルToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.新規作成ToolStripMenuItem, Me.開くToolStripMenuItem, Me.ToolStripSeparator6, Me.上書き保存ToolStripMenuItem, Me.名前を付けて保存ToolStripMenuItem, Me.ToolStripSeparator7, Me.読込履歴ToolStripMenuItem, Me.ToolStripSeparator8, Me.バックＤＡＴＡ読込ToolStripMenuItem, Me.読込バックデータ保存ToolStripMenuItem, Me.新規ＤＸＦ読込ToolStripMenuItem, Me.保存ＤＡＴＡ読込ToolStripMenuItem, Me.読込バックデータ破棄ToolStripMenuItem, Me.ToolStripSeparator9, Me.ＤＸＦ出力ToolStripMenuItem, Me.ToolStripSeparator10, Me.接合金物再計算ToolStripMenuItem, Me.壁重複整理ToolStripMenuItem, Me.部屋整理ToolStripMenuItem, Me.詳細建物重量デフォルト値読込ToolStripMenuItem, Me.フォルダ変更ToolStripMenuItem, Me.フォルダ確認ToolStripMenuItem, Me.ToolStripSeparator11, Me.終了ToolStripMenuItem})
+        Me.ファイルToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.新規作成ToolStripMenuItem, Me.開くToolStripMenuItem, Me.ToolStripSeparator6, Me.上書き保存ToolStripMenuItem, Me.名前を付けて保存ToolStripMenuItem, Me.ToolStripSeparator7, Me.読込履歴ToolStripMenuItem, Me.ToolStripSeparator8, Me.バックＤＡＴＡ読込ToolStripMenuItem, Me.ToolStripSeparator9, Me.ＤＸＦ出力ToolStripMenuItem, Me.ToolStripSeparator10, Me.接合金物再計算ToolStripMenuItem, Me.壁重複整理ToolStripMenuItem, Me.部屋整理ToolStripMenuItem, Me.詳細建物重量デフォルト値読込ToolStripMenuItem, Me.フォルダ変更ToolStripMenuItem, Me.フォルダ確認ToolStripMenuItem, Me.ToolStripSeparator11, Me.終了ToolStripMenuItem})
         Me.ファイルToolStripMenuItem.Name = "ファイルToolStripMenuItem"
         Me.ファイルToolStripMenuItem.Text = "ファイル"
         '
@@ -4924,6 +4924,7 @@ Partial Public Class maincad
         'バックＤＡＴＡ読込ToolStripMenuItem
         '
         Me.バックＤＡＴＡ読込ToolStripMenuItem.Name = "バックＤＡＴＡ読込ToolStripMenuItem"
+        Me.バックＤＡＴＡ読込ToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.読込バックデータ保存ToolStripMenuItem, Me.新規ＤＸＦ読込ToolStripMenuItem, Me.保存ＤＡＴＡ読込ToolStripMenuItem, Me.読込バックデータ破棄ToolStripMenuItem})
         Me.バックＤＡＴＡ読込ToolStripMenuItem.Text = "バックＤＡＴＡ読込"
         '
         '読込バックデータ保存ToolStripMenuItem
@@ -5005,13 +5006,14 @@ Partial Public Class maincad
         '
         '原点移動ToolStripMenuItem
         '
-        Me.原点移動ToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.移動するToolStripMenuItem, Me.全ＤＡＴＡToolStripMenuItem, Me.表示階ToolStripMenuItem, Me.前に戻すToolStripMenuItem, Me.ToolStripSeparator39, Me.原点中央ToolStripMenuItem, Me.原点左上ToolStripMenuItem, Me.原点右上ToolStripMenuItem, Me.原点左下ToolStripMenuItem, Me.原点右下ToolStripMenuItem})
+        Me.原点移動ToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.移動するToolStripMenuItem, Me.前に戻すToolStripMenuItem, Me.ToolStripSeparator39, Me.原点中央ToolStripMenuItem, Me.原点左上ToolStripMenuItem, Me.原点右上ToolStripMenuItem, Me.原点左下ToolStripMenuItem, Me.原点右下ToolStripMenuItem})
         Me.原点移動ToolStripMenuItem.Name = "原点移動ToolStripMenuItem"
         Me.原点移動ToolStripMenuItem.Text = "原点移動"
         '
         '移動するToolStripMenuItem
         '
         Me.移動するToolStripMenuItem.Name = "移動するToolStripMenuItem"
+        Me.移動するToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.全ＤＡＴＡToolStripMenuItem, Me.表示階ToolStripMenuItem})
         Me.移動するToolStripMenuItem.Text = "移動する"
         '
         '全ＤＡＴＡToolStripMenuItem
@@ -5032,13 +5034,14 @@ Partial Public Class maincad
         '
         'データ２点移動ToolStripMenuItem
         '
-        Me.データ２点移動ToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.移動する２ToolStripMenuItem, Me.全ＤＡＴＡ２ToolStripMenuItem1, Me.表示階２ToolStripMenuItem, Me.前に戻す２ToolStripMenuItem})
+        Me.データ２点移動ToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.移動する２ToolStripMenuItem, Me.前に戻す２ToolStripMenuItem})
         Me.データ２点移動ToolStripMenuItem.Name = "データ２点移動ToolStripMenuItem"
         Me.データ２点移動ToolStripMenuItem.Text = "データ２点移動"
         '
         '移動する２ToolStripMenuItem
         '
         Me.移動する２ToolStripMenuItem.Name = "移動する２ToolStripMenuItem"
+        Me.移動する２ToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.全ＤＡＴＡ２ToolStripMenuItem1, Me.表示階２ToolStripMenuItem})
         Me.移動する２ToolStripMenuItem.Text = "移動する２"
         '
         '全ＤＡＴＡ２ToolStripMenuItem1
