@@ -3,6 +3,10 @@ Imports ma
 
 ' J10-J12: drawing on a floor, bulk delete/copy, attribute editing; then the rules they rest on.
 Public Class DrawingTests
+    Public Sub New()
+        Ui(AddressOf Harness.Reset)
+    End Sub
+
     ' A drawing with nothing stored, on floor 1 of a two-storey house. mh.FileNew (the New job)
     ' can't finish here: its radio resets throw for want of hidden values (the radio's case read
     ' through a hidden property name, weights parsed from hidden default texts), so the tables it

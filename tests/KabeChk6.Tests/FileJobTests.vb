@@ -8,6 +8,7 @@ Public Class FileJobTests
 
     Public Sub New()
         Directory.CreateDirectory(Folder)
+        Ui(AddressOf Harness.Reset)
     End Sub
 
     ' Mono's message boxes give their Yes button no DialogResult (None): that answer makes
@@ -199,6 +200,9 @@ Public Class FileJobTests
                    Invoke(f, "tgb")
                    f.Size = size
                    f.環境設定ToolStripMenuItem.PerformClick()
+                   ' Its Load stops where a method radio's handler dispatches on CallByName(sender, ml.kff), a hidden value.
+                   Dim stopped = Harness.TakeWindowFailure()
+                   If stopped IsNot Nothing Then Assert.IsType(Of MissingMemberException)(stopped)
                    Dim k = KabeChk6.My.MyProject.Forms.kankyo
                    ' The dialog shows tga's hidden defaults (""): the grid size it converts is typed in.
                    k.Textグリッド寸法.Text = "910"

@@ -68,6 +68,36 @@ Public Module Harness
         target.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).SetValue(target, value)
     End Sub
 
+    ' Takes the exception a window message raised during this Ui call, for a test that expects one.
+    Public Function TakeWindowFailure() As Exception
+        Dim failure = windowFailure
+        windowFailure = Nothing
+        Return failure
+    End Function
+
+    ' Each test starts from the main window as the program leaves it after start: no other window
+    ' open, the main window enabled, every tab page shown, unsaved (HozonCHK and its mirrors set,
+    ' as the start's file notice sets them), boxes answered OK.
+    Public Sub Reset()
+        Dim f = MainWindow()
+        For Each w As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If w IsNot f AndAlso w IsNot host Then w.Dispose()
+        Next
+        f.Enabled = True
+        f.MenuStrip1.Enabled = True : f.ToolStrip1.Enabled = True : f.TabControl1.Enabled = True
+        ' Under Mono, TabPages.Clear (mh.mj.ChangeTabPageVisible) throws while the focus is inside a page.
+        f.ActiveControl = f.TabControl1
+        Dim iiy = GetField(f, "iiy")
+        For i = 0 To CType(GetField(iiy, "pageStates"), Array).Length - 1
+            Invoke(iiy, "ChangeTabPageVisible", i, True)
+        Next
+        ma.mh.HozonCHK = True
+        ma.mh.stuvwxy = True : ma.mh.stuuwxy = True : ma.mh.stuvvxy = True
+        ma.mh.stuvxxy = True : ma.mh.sttvwxy = True : ma.mh.stuwwxy = True
+        ma.mh.ベタ基礎登録Chk = False
+        Answer = DialogResult.OK
+    End Sub
+
     Public Function GetField(target As Object, name As String) As Object
         Return target.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(target)
     End Function

@@ -2,6 +2,10 @@ Imports System.IO
 Imports mh = ma.mh
 
 Partial Public Class RuleTests
+    Public Sub New()
+        Ui(AddressOf Harness.Reset)
+    End Sub
+
     ' Loaders and locks of the open paths.
 
     ' A project file whose tag is not ml.ooi: tgx refuses it and starts a new project. (tgy checks

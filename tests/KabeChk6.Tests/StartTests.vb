@@ -1,4 +1,8 @@
 Public Class StartTests
+    Public Sub New()
+        Ui(AddressOf Harness.Reset)
+    End Sub
+
     <Fact>
     Public Sub MainWindowStartsWithMenusToolbarTabsAndBoard()
         Ui(Sub()

@@ -3,13 +3,28 @@ Imports ma
 ' J17 weights and column load, J19 mat foundation, J20 print gates, and the rules they rest on.
 Public Class WeightPrintTests
 
-    ' Shows the tab pages that hold c, so that its PerformClick reaches the handler.
+    ' Shows the tab pages that hold c, so that its PerformClick reaches the handler: a page the
+    ' program hid is shown again as the program shows pages (iiy.ChangeTabPageVisible).
     Private Shared Sub Reveal(c As Control)
         Dim p = c.Parent
         While p IsNot Nothing
-            If TypeOf p Is TabPage Then CType(p.Parent, TabControl).SelectedTab = CType(p, TabPage)
+            If TypeOf p Is TabPage Then
+                If p.Parent Is Nothing Then
+                    Dim f = MainWindow()
+                    Dim iiy = GetField(f, "iiy")
+                    Dim pages = CType(GetField(iiy, "pageStates"), Array)
+                    For i = 0 To pages.Length - 1
+                        If GetField(pages.GetValue(i), "TabPage") Is p Then f.ActiveControl = f.TabControl1 : Invoke(iiy, "ChangeTabPageVisible", i, True)
+                    Next
+                End If
+                CType(p.Parent, TabControl).SelectedTab = CType(p, TabPage)
+            End If
             p = p.Parent
         End While
+    End Sub
+
+    Public Sub New()
+        Ui(AddressOf Harness.Reset)
     End Sub
 
     Private Shared Function Fresh() As KabeChk6.maincad
