@@ -134,6 +134,8 @@ Public Class FileJobTests
                Dim f = Fresh()
                Dim file = NewPath("saveas.dat")
                DrawPlan(f)
+               ' The dialog opens in a small folder of the test's (the temp folder can keep Mono's dialog listing).
+               mh.DATADRIVE = Directory.CreateDirectory(Path.Combine(Folder, "start")).FullName
                AnswerFileDialog(file)
                f.名前を付けて保存ToolStripMenuItem.PerformClick()
                Assert.Equal(Folder, mh.DATADRIVE)
@@ -151,6 +153,7 @@ Public Class FileJobTests
                Dim f = Fresh()
                Dim file = NewPath("out.dxf")
                DrawPlan(f)
+               mh.DXFDRIVE = Folder
                AnswerFileDialog(file)
                f.ＤＸＦ出力当階ToolStripMenuItem.PerformClick()
                Dim lines = IO.File.ReadAllLines(file)
