@@ -8,6 +8,7 @@ Public Class FileJobTests
 
     Public Sub New()
         Directory.CreateDirectory(Folder)
+        Ui(AddressOf Harness.Reset)
     End Sub
 
     ' Mono's message boxes give their Yes button no DialogResult (None): that answer makes
@@ -133,6 +134,8 @@ Public Class FileJobTests
                Dim f = Fresh()
                Dim file = NewPath("saveas.dat")
                DrawPlan(f)
+               ' The dialog opens in a small folder of the test's (the temp folder can keep Mono's dialog listing).
+               mh.DATADRIVE = Directory.CreateDirectory(Path.Combine(Folder, "start")).FullName
                AnswerFileDialog(file)
                f.名前を付けて保存ToolStripMenuItem.PerformClick()
                Assert.Equal(Folder, mh.DATADRIVE)
@@ -150,6 +153,7 @@ Public Class FileJobTests
                Dim f = Fresh()
                Dim file = NewPath("out.dxf")
                DrawPlan(f)
+               mh.DXFDRIVE = Folder
                AnswerFileDialog(file)
                f.ＤＸＦ出力当階ToolStripMenuItem.PerformClick()
                Dim lines = IO.File.ReadAllLines(file)
@@ -199,6 +203,9 @@ Public Class FileJobTests
                    Invoke(f, "tgb")
                    f.Size = size
                    f.環境設定ToolStripMenuItem.PerformClick()
+                   ' Its Load stops where a method radio's handler dispatches on CallByName(sender, ml.kff), a hidden value.
+                   Dim stopped = Harness.TakeWindowFailure()
+                   If stopped IsNot Nothing Then Assert.IsType(Of MissingMemberException)(stopped)
                    Dim k = KabeChk6.My.MyProject.Forms.kankyo
                    ' The dialog shows tga's hidden defaults (""): the grid size it converts is typed in.
                    k.Textグリッド寸法.Text = "910"

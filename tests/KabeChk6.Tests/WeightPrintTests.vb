@@ -3,13 +3,28 @@ Imports ma
 ' J17 weights and column load, J19 mat foundation, J20 print gates, and the rules they rest on.
 Public Class WeightPrintTests
 
-    ' Shows the tab pages that hold c, so that its PerformClick reaches the handler.
+    ' Shows the tab pages that hold c, so that its PerformClick reaches the handler: a page the
+    ' program hid is shown again as the program shows pages (iiy.ChangeTabPageVisible).
     Private Shared Sub Reveal(c As Control)
         Dim p = c.Parent
         While p IsNot Nothing
-            If TypeOf p Is TabPage Then CType(p.Parent, TabControl).SelectedTab = CType(p, TabPage)
+            If TypeOf p Is TabPage Then
+                If p.Parent Is Nothing Then
+                    Dim f = MainWindow()
+                    Dim iiy = GetField(f, "iiy")
+                    Dim pages = CType(GetField(iiy, "pageStates"), Array)
+                    For i = 0 To pages.Length - 1
+                        If GetField(pages.GetValue(i), "TabPage") Is p Then f.ActiveControl = f.TabControl1 : Invoke(iiy, "ChangeTabPageVisible", i, True)
+                    Next
+                End If
+                CType(p.Parent, TabControl).SelectedTab = CType(p, TabPage)
+            End If
             p = p.Parent
         End While
+    End Sub
+
+    Public Sub New()
+        Ui(AddressOf Harness.Reset)
     End Sub
 
     Private Shared Function Fresh() As KabeChk6.maincad
@@ -37,7 +52,12 @@ Public Class WeightPrintTests
                ' 200 * 2.8 / 2.8 = 200.
                Assert.Equal("200", f.Label柱負担内壁荷重１階.Text)
 
-               ' Simple building weight: roof area times the sum of the roof loads, then the total.
+               ' Simple building weight of a one-storey house: roof area times the sum of the roof loads,
+               ' then the total. The view puts the roof button in Group簡２バ, which the one-storey layout
+               ' hides (the New job leaves one), so the two-storey layout shows it and Kaidate is set back.
+               ' The layout shows the storey heights of the settings, as a settings file holds them.
+               mh.KankyoSettei(311) = "2900" : mh.KankyoSettei(312) = "2900"
+               f.Radio２階建.Checked = True : mh.Kaidate = 0
                f.Text簡Ｒ屋根面積.Text = "50" : f.Text簡Ｒ小屋面積.Text = "10"
                f.Text簡Ｒ小屋荷重.Text = "0.5" : f.Text簡Ｒ小屋長積載.Text = "0.1"
                f.Text簡Ｒ屋根荷重.Text = "0.98" : f.Text簡Ｒ太陽荷重.Text = "0.2"
