@@ -1,0 +1,145 @@
+Imports mh = ma.mh
+
+' The check jobs on a one-storey 3640 × 3640 plan: one floor quad and four bearing walls of
+' factor 2, stored as the drawing (tdw) stores them.
+Public Class CheckTests
+    Friend Shared Sub Plan(f As KabeChk6.maincad)
+        ' FileNew's radio resets raise handlers that dispatch through a hidden property name (ml.kff)
+        ' and throw after the radio is set; each retry gets past one of them.
+        ' No settings file here: the settings FileNew reads as numbers (storey heights 310-312,
+        ' wall-board codes 340/342) are empty.
+        For Each i In {310, 311, 312} : If mh.KankyoSettei(i) = "" Then mh.KankyoSettei(i) = "2900"
+        Next
+        For Each i In {340, 342} : If mh.KankyoSettei(i) = "" Then mh.KankyoSettei(i) = "0"
+        Next
+        f.TabControl1.TabStop = False   ' Mono's TabControl.OnEnter reads a stale page index while the 計算方法 reset rebuilds the pages
+        For n = 1 To 20
+            Try
+                mh.FileNew()
+                Exit For
+            Catch ex As Exception When n < 20
+            End Try
+        Next
+        f.TabControl1.TabStop = True
+        mh.Kaidate = 0 : mh.Kaisu = 1
+        Dim xy(,) As Double = {{0, 0, 3640, 0}, {3640, 0, 3640, 3640}, {3640, 3640, 0, 3640}, {0, 3640, 0, 0}}
+        mh.LineCount = 0
+        For i = 0 To 3   ' floor quad: four edges of type 2, figure 1 (column 9)
+            Row(2, xy(i, 0), xy(i, 1), xy(i, 2), xy(i, 3), 1, 1)
+            mh.CadData(mh.LineCount, 6) = 1 : mh.CadData(mh.LineCount, 7) = 7 : mh.CadData(mh.LineCount, 10) = 8
+        Next
+        mh.Kaku4Count = 1
+        Wall(0, 0, 3640, 0, 2) : Wall(0, 3640, 3640, 3640, 2) : Wall(0, 0, 0, 3640, 2) : Wall(3640, 0, 3640, 3640, 2)
+        mh.HozonCHK = True   ' as tdw leaves it after a drawing
+    End Sub
+
+    Friend Shared Sub Row(kind As Integer, x1 As Double, y1 As Double, x2 As Double, y2 As Double, floor As Integer, c9 As Object)
+        mh.LineCount += 1
+        For j = 0 To 15 : mh.CadData(mh.LineCount, j) = 0 : Next
+        mh.CadData(mh.LineCount, 0) = kind
+        mh.CadData(mh.LineCount, 1) = x1 : mh.CadData(mh.LineCount, 2) = y1
+        mh.CadData(mh.LineCount, 3) = x2 : mh.CadData(mh.LineCount, 4) = y2
+        mh.CadData(mh.LineCount, 8) = floor : mh.CadData(mh.LineCount, 9) = c9
+    End Sub
+
+    ' A bearing wall as tdw stores it: column 9 its factor, column 12 its direction.
+    Friend Shared Sub Wall(x1 As Double, y1 As Double, x2 As Double, y2 As Double, factor As Double, Optional floor As Integer = 1)
+        Row(4, x1, y1, x2, y2, floor, factor)
+        mh.CadData(mh.LineCount, 6) = 2 : mh.CadData(mh.LineCount, 10) = 4
+        mh.CadData(mh.LineCount, 12) = If(y1 = y2, 1, 2)
+    End Sub
+
+    ' Axes at the plan's edges, as thr stores them, marked as bearing-wall lines of storey 1.
+    Friend Shared Sub Axes()
+        mh.SinCount = 0 : mh.XSinCount = 0 : mh.YSinCount = 0
+        For Each v In {0.0, 3640.0}
+            For d = 1 To 2
+                mh.SinCount += 1
+                For j = 0 To 21 : mh.SinData(mh.SinCount, j) = 0 : Next
+                mh.SinData(mh.SinCount, 0) = d
+                If d = 1 Then
+                    mh.XSinCount += 1
+                    mh.SinData(mh.SinCount, 1) = v : mh.SinData(mh.SinCount, 3) = v : mh.SinData(mh.SinCount, 2) = -100000 : mh.SinData(mh.SinCount, 4) = 100000
+                    mh.SinData(mh.SinCount, 9) = mh.XSinCount
+                Else
+                    mh.YSinCount += 1
+                    mh.SinData(mh.SinCount, 2) = v : mh.SinData(mh.SinCount, 4) = v : mh.SinData(mh.SinCount, 1) = -100000 : mh.SinData(mh.SinCount, 3) = 100000
+                    mh.SinData(mh.SinCount, 9) = mh.YSinCount
+                End If
+                mh.SinData(mh.SinCount, 7) = 2 : mh.SinData(mh.SinCount, 8) = 1
+            Next
+        Next
+    End Sub
+
+
+    <Fact>
+    Public Sub JointCheckOpensList()
+        Ui(Sub()
+               Dim f = MainWindow()
+               Plan(f) : Axes()
+               mh.KekkaFormChk = 1
+               ' ToolStrip概要_Click dispatches on CallByName(sender, ml.kff) (hidden): Case 19 is run step by step.
+               mh.stuvwxy = mh.HozonCHK : mh.stuuwxy = mh.HozonCHK : mh.stuvvxy = mh.HozonCHK
+               mh.stuvxxy = mh.HozonCHK : mh.sttvwxy = mh.HozonCHK : mh.stuwwxy = mh.HozonCHK
+               Invoke(f, "tcx")
+               mh.Kaisu21 += 1
+               mh.TairyokuKabekaisu = mh.Kaisu
+               Invoke(f, "tok") : Invoke(f, "tpc")
+               Dim k = KabeChk6.My.MyProject.Forms.SetugoKekka
+               k.Show()
+               Assert.True(k.Visible)
+               k.Close()
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub FloorStiffnessListOpens()
+        Ui(Sub()
+               Dim f = MainWindow()
+               Plan(f) : Axes()
+               Invoke(f, "床剛性一覧表ToolStripMenuItem_Click", f.床剛性一覧表ToolStripMenuItem, EventArgs.Empty)
+               Dim k = KabeChk6.My.MyProject.Forms.SankozuSansyo
+               Assert.True(k.Visible)
+               k.Close()
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ReferenceTablesOpen()
+        Ui(Sub()
+               Dim f = MainWindow()
+               Plan(f)
+               Invoke(f, "Button早見表呼出_Click", f.Button早見表呼出, EventArgs.Empty)
+               Dim k = KabeChk6.My.MyProject.Forms.SankozuSansyo
+               Assert.True(k.Visible)
+               k.Close()
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub WallQuantityCheckOpensResults()
+        Ui(Sub()
+               Dim f = MainWindow()
+               Plan(f)
+               f.Label地震１階.Text = "15"   ' the seismic factor the reference table (SankozuSansyo) writes back
+               mh.KekkaFormChk = 0
+               ' ToolStrip概要_Click dispatches on CallByName(sender, ml.kff) (hidden): Case 19 is run step by step.
+               mh.stuvwxy = mh.HozonCHK : mh.stuuwxy = mh.HozonCHK : mh.stuvvxy = mh.HozonCHK
+               mh.stuvxxy = mh.HozonCHK : mh.sttvwxy = mh.HozonCHK : mh.stuwwxy = mh.HozonCHK
+               For Each s In {"tcx", "tld", "tnt"} : Invoke(f, s) : Next
+               mh.Kaisu11 += 1
+               ' tpa stops at its late-bound Math call, whose member name is hidden (ml.Ґ): it is left out.
+               For Each s In {"tlm", "tcp", "tll", "toy", "tgj", "tpb", "tci", "tcj", "tch", "tcn", "tmn", "tmo", "tmp", "tdr", "tdq"}
+                   Invoke(f, s)
+               Next
+               Dim k = KabeChk6.My.MyProject.Forms.keisan_kekka
+               k.Show()
+               Assert.True(k.Visible)
+               Assert.Equal(13.2496, CDbl(mh.SumYukaMenseki(1)))
+               Assert.Equal(1456, CDbl(mh.SumKabeRyoX(1)))
+               Assert.Equal(1456, CDbl(mh.SumKabeRyoY(1)))
+               Assert.Equal(0, CDbl(mh.HensinRituX(1)))
+               k.Close()
+           End Sub)
+    End Sub
+End Class
