@@ -1,0 +1,119 @@
+Imports System.Drawing
+Imports mh = ma.mh
+
+' The calculation rules of the check jobs on small hand-made inputs, one test per rule, each
+' value worked out by hand from the rule as the code states it. Not reachable here: the
+' eccentricity rule (tpa and keisan_kekka.HokoZenkaiHantei take each wall's length through the
+' Math member named by ml.Ґ) and the quarter ratios themselves (set only in radio handlers that
+' dispatch on CallByName(sender, ml.kff)).
+Public Class CalcRuleTests
+    Public Sub New()
+        Ui(AddressOf Harness.Reset)
+    End Sub
+
+    ' toz: required = the larger of wind and Af × seismic factor rounded up to 0.01; storey 2
+    ' only in a two-storey house; a storey passes (blue) when its walls reach the required length.
+    <Fact>
+    Public Sub WallQuantityRequiredAgainstExisting()
+        Ui(Sub()
+               Dim f = MainWindow()
+               mh.Kaisu = 1 : mh.Kaidate = 0 : mh.KeisanHoho = 11 : mh.WorkSentakuSyile = 1
+               f.Label地震１階.Text = "15"
+               mh.Af用床面積(1) = 33.12 : mh.JisinRyoku(1) = 0.29
+               mh.Af用床面積(2) = 20 : mh.JisinRyoku(2) = 0.5 : mh.JisinjiKabeRyo(2) = 0
+               mh.HuatujiKabeRyoX(1) = 5 : mh.HuatujiKabeRyoY(1) = 12
+               mh.Seino_SumKabeRyoX(1) = 9.61 : mh.Seino_SumKabeRyoY(1) = 11.99
+               Invoke(f, "toz")
+               ' 33.12 × 0.29 = 9.6048 -> 961.38 -> 9.61; wind 5 is less, wind 12 is more.
+               Assert.Equal(9.61, CDbl(mh.JisinjiKabeRyo(1)), 6)
+               Assert.Equal(9.61, CDbl(mh.HituyoKabeRyoX(1)), 6)
+               Assert.Equal(12.0, CDbl(mh.HituyoKabeRyoY(1)), 6)
+               Assert.Equal(0.0, CDbl(mh.JisinjiKabeRyo(2)))
+               Assert.Equal(Color.Blue, f.Label壁量Ｘ.ForeColor)
+               Assert.Equal(Color.Red, f.Label壁量Ｙ.ForeColor)
+               ' Two storeys: 20 × 0.5 = 10.
+               mh.Kaidate = 1
+               Invoke(f, "toz")
+               Assert.Equal(10.0, CDbl(mh.JisinjiKabeRyo(2)), 6)
+           End Sub)
+    End Sub
+
+    ' The quarter rule's side ratio: smaller over larger side, cut to 0.01; 0.5 or more passes.
+    <Fact>
+    Public Sub QuarterSideRatioPassesFromHalf()
+        Ui(Sub()
+               Dim k = KabeChk6.My.MyProject.Forms.keisan_kekka
+               SetField(k, "cxm", 1)
+               mh.JusokuRituX(1, 0) = 0.9 : mh.JusokuRituX(1, 1) = 1.4
+               mh.JusokuRituY(1, 0) = 1.2 : mh.JusokuRituY(1, 1) = 0.5
+               Invoke(k, "hyoujikanuri")
+               ' X: 0.9 / 1.4 = 0.642 -> 0.64 (pass); Y: 0.5 / 1.2 = 0.416 -> 0.41 (fail).
+               Assert.Equal(0.64, CDbl(mh.JusokuKabeRitu(1, 1)), 6)
+               Assert.Equal(0.41, CDbl(mh.JusokuKabeRitu(1, 0)), 6)
+               Assert.Equal(Color.Blue, k.Label30.ForeColor)
+               Assert.Equal(Color.Red, k.Label33.ForeColor)
+           End Sub)
+    End Sub
+
+    ' SetugoKeisanAll on two joints of one line with no beams: N = width × 0.5 less 0.6 (T) and
+    ' less 1 (C), summed, then the fitting size from the N value's band. Rows are marked as the
+    ' program marks them (column 15 = ml.lnv).
+    <Fact>
+    Public Sub JointNValueSelectsTheFitting()
+        Ui(Sub()
+               mh.LineCount = 0 : mh.JikuHyoji = 0 : mh.Kaidate = 0 : mh.NSUJIKAICHK = False
+               mh.NchiHosei(0) = 1 : mh.NchiHosei(2) = 1
+               mh.KenkokuSetugoCount = 2
+               For n = 1 To 2
+                   For c = 0 To 30 : mh.KenkokuSetugo1(n, c) = 0 : mh.KenkokuSetugo2(n, c) = 0 : Next
+                   mh.KenkokuSetugo1(n, 15) = ma.ml.lnv() : mh.KenkokuSetugo2(n, 15) = ma.ml.lnv()
+                   mh.KenkokuSetugo1(n, 1) = n * 2000 : mh.KenkokuSetugo2(n, 1) = n * 2000
+                   mh.KenkokuSetugo1(n, 2) = 4 - n : mh.KenkokuSetugo2(n, 2) = 4 - n
+               Next
+               mh.SetugoKeisanAll()
+               ' Width 3: T 1.5 - 0.6 = 0.9, C 1.5 - 1 = 0.5, N 1.4 -> 7.5; T alone 0.9 -> 5.1.
+               Assert.Equal(1.4, CDbl(mh.KenkokuSetugo1(1, 11)), 5)
+               Assert.Equal(7.5, CDbl(mh.KenkokuSetugo1(1, 12)), 5)
+               Assert.Equal(5.1, CDbl(mh.KenkokuSetugo2(1, 12)), 5)
+               ' Width 2: C 1 - 1 = 0, so N is T's 0.4 -> 3.4.
+               Assert.Equal(0.4, CDbl(mh.KenkokuSetugo1(2, 11)), 5)
+               Assert.Equal(3.4, CDbl(mh.KenkokuSetugo1(2, 12)), 5)
+               ' N1N2Keisan: each part cut to 0.01 toward zero, 0.5 + (-0.209 -> -0.2) = 0.3;
+               ' a zero first part takes the second as it is.
+               mh.KeisanNo1 = 1 : mh.KeisanNo2 = 2
+               mh.KenkokuSetugo1(1, 10) = 0.5 : mh.KenkokuSetugo2(2, 10) = -0.209
+               mh.N1N2Keisan()
+               Assert.Equal(0.3, CDbl(mh.KenkokuSetugo1(1, 11)), 5)
+               mh.KenkokuSetugo1(1, 10) = 0
+               mh.N1N2Keisan()
+               Assert.Equal(-0.209, CDbl(mh.KenkokuSetugo1(1, 11)), 5)
+           End Sub)
+    End Sub
+
+    ' HiutiSantei: area per horizontal brace and brace type give the specification number and the
+    ' floor multiplier; the YukaBairituChk setting widens the middle band from 3.3 to 3.75.
+    ' HiutiSiyoBangoSantei then marks the specification (number - 20) in the table.
+    <Fact>
+    Public Sub FloorStiffnessOfHorizontalBraces()
+        Ui(Sub()
+               Dim Hiuti = Sub(area As Double, kind As Integer, wide As Boolean)
+                               mh.HiutiMenseki = area : mh.HiutiBangoIN = kind : mh.YukaBairituChk = wide
+                               mh.HiutiSantei()
+                           End Sub
+               Hiuti(3.5, 1, False)
+               Assert.Equal(28, CInt(mh.HiutiBangoOUT)) : Assert.Equal(0.18, CDbl(mh.HiutiYukaBairitu), 6)
+               Hiuti(3.5, 1, True)
+               Assert.Equal(25, CInt(mh.HiutiBangoOUT)) : Assert.Equal(0.36, CDbl(mh.HiutiYukaBairitu), 6)
+               Hiuti(2.0, 4, False)
+               Assert.Equal(31, CInt(mh.HiutiBangoOUT)) : Assert.Equal(0.6, CDbl(mh.HiutiYukaBairitu), 6)
+               Hiuti(5.1, 0, False)
+               Assert.Equal("", CStr(mh.HiutiBangoOUT)) : Assert.Equal(0.0, CDbl(mh.HiutiYukaBairitu))
+               mh.YukaBairituChk = False
+               Array.Clear(mh.HiutiSiyoBango, 0, mh.HiutiSiyoBango.Length)
+               mh.KaiHyoji = 0 : mh.YukaBairituCount1X = 1 : mh.YukaBairituCount1Y = 0
+               mh.YukaBairituKeisan1X(0, 7) = 28
+               mh.HiutiSiyoBangoSantei()
+               Assert.Equal(1, CInt(mh.HiutiSiyoBango(8)))
+           End Sub)
+    End Sub
+End Class
