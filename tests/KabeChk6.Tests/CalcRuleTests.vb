@@ -116,4 +116,35 @@ Public Class CalcRuleTests
                Assert.Equal(1, CInt(mh.HiutiSiyoBango(8)))
            End Sub)
     End Sub
+
+    ' TairyokukabeSantei, the wall lines the floor-stiffness table rests on: walls on a line give
+    ' length × factor / 10 (walls under 899 count for nothing); the line is class 1 when that
+    ' reaches 60 % of its width / 10 and 400, else 2 at the plan's edge and 3 inside; a class 1 or
+    ' 2 line gets the distance (m) to the next such line below it.
+    <Fact>
+    Public Sub BearingWallLinesClassAndSpacing()
+        Ui(Sub()
+               MainWindow()
+               mh.SakuzuGosa = 5 : mh.Miman900Chk = False : mh.DFRenkabe = False
+               mh.SinCount = 0 : mh.LineCount = 0
+               For Each y In {0, 2000, 4000}   ' X axes of storey 1, each 4000 wide (column 12)
+                   mh.SinCount += 1
+                   For j = 0 To 29 : mh.SinData(mh.SinCount, j) = 0 : Next
+                   mh.SinData(mh.SinCount, 0) = 2 : mh.SinData(mh.SinCount, 2) = y : mh.SinData(mh.SinCount, 4) = y
+                   mh.SinData(mh.SinCount, 1) = -100000 : mh.SinData(mh.SinCount, 3) = 100000
+                   mh.SinData(mh.SinCount, 8) = 1 : mh.SinData(mh.SinCount, 9) = mh.SinCount : mh.SinData(mh.SinCount, 12) = 4000
+               Next
+               CheckTests.Wall(0, 0, 4000, 0, 2)
+               CheckTests.Wall(0, 2000, 1000, 2000, 1)
+               CheckTests.Wall(2000, 2000, 2800, 2000, 5)
+               mh.TairyokukabeSantei()
+               Dim row = Function(y As Integer) Enumerable.Range(0, CInt(mh.KabeSenCount1X)).First(Function(i) CDbl(mh.TairyokuKabeSen1X(i, 1)) = y)
+               ' y 0: 4000 × 2 → 800 ≥ 240 and 400; y 2000: 1000 × 1 → 100; y 4000: no wall, edge.
+               Assert.Equal(800.0, CDbl(mh.TairyokuKabeSen1X(row(0), 4)))
+               Assert.Equal(240.0, CDbl(mh.TairyokuKabeSen1X(row(0), 6)))
+               Assert.Equal(100.0, CDbl(mh.TairyokuKabeSen1X(row(2000), 4)))
+               Assert.Equal({1, 3, 2}, {0, 2000, 4000}.Select(Function(y) CInt(mh.TairyokuKabeSen1X(row(y), 9))).ToArray())
+               Assert.Equal(4.0, CDbl(mh.TairyokuKabeSen1X(row(4000), 10)))
+           End Sub)
+    End Sub
 End Class
