@@ -11587,6 +11587,7 @@ Partial Public Class maincad
         '
         Me.ListBox3.Location = New System.Drawing.Point(6, 41)
         Me.ListBox3.Name = "ListBox3"
+        Me.ListBox3.Sorted = True
         Me.ListBox3.Size = New System.Drawing.Size(120, 88)
         Me.ListBox3.ItemHeight = 12
         '
@@ -11594,6 +11595,7 @@ Partial Public Class maincad
         '
         Me.ListBox2.Location = New System.Drawing.Point(132, 41)
         Me.ListBox2.Name = "ListBox2"
+        Me.ListBox2.Sorted = True
         Me.ListBox2.Size = New System.Drawing.Size(120, 88)
         Me.ListBox2.ItemHeight = 12
         '
@@ -11601,6 +11603,7 @@ Partial Public Class maincad
         '
         Me.ListBox4.Location = New System.Drawing.Point(258, 41)
         Me.ListBox4.Name = "ListBox4"
+        Me.ListBox4.Sorted = True
         Me.ListBox4.Size = New System.Drawing.Size(120, 88)
         Me.ListBox4.ItemHeight = 12
         '

@@ -127,7 +127,7 @@ Public Class CalcRuleTests
                MainWindow()
                mh.SakuzuGosa = 5 : mh.Miman900Chk = False : mh.DFRenkabe = False
                mh.SinCount = 0 : mh.LineCount = 0
-               For Each y In {0, 2000, 4000}   ' X axes of storey 1, each 4000 wide (column 12)
+               For Each y In {4000, 2000, 0}   ' X axes of storey 1, entered out of order, each 4000 wide (column 12)
                    mh.SinCount += 1
                    For j = 0 To 29 : mh.SinData(mh.SinCount, j) = 0 : Next
                    mh.SinData(mh.SinCount, 0) = 2 : mh.SinData(mh.SinCount, 2) = y : mh.SinData(mh.SinCount, 4) = y
