@@ -4879,7 +4879,8 @@ Partial Public Class maincad
         '
         '環境設定ToolStripMenuItem
         '
-        Me.環境設定ToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.環境設定内容ToolStripMenuItem, Me.任意軸名ToolStripMenuItem, Me.デフォルトToolStripMenuItem, Me.ToolStripSeparator34, Me.環境設定削除ToolStripMenuItem, Me.建物重量環境設定削除ToolStripMenuItem, Me.ToolStripSeparator35, Me.Ｌ１１階中柱２階出隅柱ToolStripMenuItem, Me.土塗壁倍率を１０以上ToolStripMenuItem, Me.壁倍率05を土塗壁ToolStripMenuItem, Me.準耐壁倍率ToolStripMenuItem, Me.小屋裏面積含床面積ToolStripMenuItem, Me.柱金物補正１階ToolStripMenuItem, Me.階高変更低減ToolStripMenuItem, Me.階高低減内容クリアToolStripMenuItem, Me.AUTO開くToolStripMenuItem, Me.回避措置ToolStripMenuItem, Me.地震地域係数ToolStripMenuItem, Me.ToolStripSeparator41, Me.ToolStripSeparator17})
+        Me.通り芯表示ToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.環境設定内容ToolStripMenuItem, Me.任意軸名ToolStripMenuItem, Me.デフォルトToolStripMenuItem})
+        Me.環境設定ToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripSeparator34, Me.環境設定削除ToolStripMenuItem, Me.建物重量環境設定削除ToolStripMenuItem, Me.ToolStripSeparator35, Me.Ｌ１１階中柱２階出隅柱ToolStripMenuItem, Me.土塗壁倍率を１０以上ToolStripMenuItem, Me.壁倍率05を土塗壁ToolStripMenuItem, Me.準耐壁倍率ToolStripMenuItem, Me.小屋裏面積含床面積ToolStripMenuItem, Me.柱金物補正１階ToolStripMenuItem, Me.階高変更低減ToolStripMenuItem, Me.階高低減内容クリアToolStripMenuItem, Me.AUTO開くToolStripMenuItem, Me.回避措置ToolStripMenuItem, Me.地震地域係数ToolStripMenuItem, Me.ToolStripSeparator41, Me.ToolStripSeparator17})
         Me.環境設定ToolStripMenuItem.Name = "環境設定ToolStripMenuItem"
         Me.環境設定ToolStripMenuItem.Text = "環境設定"
         '
@@ -11611,6 +11612,7 @@ Partial Public Class maincad
         '
         Me.金物平面表示無ToolStripMenuItem.Name = "金物平面表示無ToolStripMenuItem"
         Me.金物平面表示無ToolStripMenuItem.Text = "金物平面表示無"
+        Me.金物平面表示無ToolStripMenuItem.Visible = False
         '
         'main_bord
         '

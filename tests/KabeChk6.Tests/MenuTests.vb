@@ -8,9 +8,8 @@ Public Class MenuTests
         Ui(AddressOf Harness.Reset)
     End Sub
 
-    ' Every item without a submenu has a handler for its Click (the load history items: MouseUp).
-    ' 通り芯表示 and 金物平面表示無 have none in the first commit (nothing handles, sets or reads
-    ' them); the view is asked to make them a submenu's parent and hidden.
+    ' Every shown item without a submenu has a handler for its Click (the load history items:
+    ' MouseUp). 金物平面表示無, which nothing in the first commit handles, sets or reads, is hidden.
     <Fact>
     Public Sub EveryMenuItemAndToolbarButtonHasItsHandler()
         Ui(Sub()
@@ -26,7 +25,7 @@ Public Class MenuTests
                walk(f.ToolStrip1.Items)
                Dim unhandled = items.Where(Function(it) Not TypeOf it Is ToolStripSeparator AndAlso
                                                         Not (TypeOf it Is ToolStripMenuItem AndAlso CType(it, ToolStripMenuItem).HasDropDownItems) AndAlso
-                                                        it IsNot f.通り芯表示ToolStripMenuItem AndAlso it IsNot f.金物平面表示無ToolStripMenuItem AndAlso
+                                                        it.Available AndAlso
                                                         Not Handled(it, "ClickEvent") AndAlso Not Handled(it, "MouseUpEvent")).Select(Function(it) it.Text)
                Assert.True(items.Count > 200)
                Assert.Empty(unhandled)
