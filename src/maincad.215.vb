@@ -7,11 +7,10 @@ Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' KabeGH_X and KabeGH_Y are indexed 0 to 7 in tnm, so both must be allocated with at least
-    ''' eight elements before it runs.
+    ''' KabeGH_X and KabeGH_Y are indexed 0 to 7 in tnm.
     ''' </summary>
-    Private KabeGH_X() As Object
-    Private KabeGH_Y() As Object
+    Private KabeGH_X(7) As Object
+    Private KabeGH_Y(7) As Object
 
     Private Sub テキスト全選択ToolStripMenuItem_Click_1(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles テキスト全選択ToolStripMenuItem.Click
         ' The menu item's Checked state picks the branch, and TextSentakuChk and KankyoSettei(98)
