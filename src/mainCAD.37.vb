@@ -144,7 +144,7 @@ Partial Public Class maincad
             ' Copies all 20 elements, 0 to 19, of the selected special wall's row into the target
             ' row.
             For i As Integer = 0 To 19
-                KabeYoso(SgKab複写予定, i) = KabeYoso(BtnPttＮo, i)
+                KabeYoso(複写列数, i) = KabeYoso(BtnPttＮo, i)
             Next
 
             Call Kabecopy()
@@ -169,13 +169,13 @@ Partial Public Class maincad
     End Sub
 
     ''' <summary>
-    ''' After a spec row has been copied into row SgKab複写予定, the special walls that use that row
+    ''' After a spec row has been copied into row 複写列数, the special walls that use that row
     ''' take its values again by the plain recalculation of ApplyWallSpec, and the spec table and
     ''' the plan are redrawn.
     ''' </summary>
     Private Sub Kabecopy()
         Dim i As Integer
-        Dim t As Integer = Val(SgKab複写予定)
+        Dim t As Integer = Val(複写列数)
 
         For i = 1 To LineCount
             If CadData(i, 0) = 4 AndAlso (CadData(i, 10) = 30 And Val(CadData(i, 15)) - 1 = t) Then

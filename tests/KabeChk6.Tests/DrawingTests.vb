@@ -194,6 +194,28 @@ Public Class DrawingTests
            End Sub)
     End Sub
 
+    ' --- special wall spec copy ---
+
+    <Fact>
+    Public Sub SpecialWallSpecCopiesIntoTheClickedColumn()
+        Ui(Sub()
+               Dim f = Floor1()
+               Dim kept = CType(mh.KabeYoso.Clone(), Object(,))
+               Try
+                   For i = 0 To 19 : mh.KabeYoso(0, i) = i + 1 : mh.KabeYoso(2, i) = 0 : Next
+                   f.TabControl1.SelectedTab = f.TabPage4
+                   f.Button特殊複写Ｃ.PerformClick()
+                   f.Radio仕様特壁B.Checked = True
+                   f.Radio仕様特壁A.Checked = True
+                   AnsweringYes(Sub() f.Button壁番号複写.PerformClick())
+                   Assert.Equal(Enumerable.Range(1, 20).Select(Function(v) CDbl(v)), Enumerable.Range(0, 20).Select(Function(i) CDbl(mh.KabeYoso(2, i))))
+                   Assert.False(f.Panel壁仕様複写.Visible)
+               Finally
+                   mh.KabeYoso = kept
+               End Try
+           End Sub)
+    End Sub
+
     ' --- rules the jobs rest on ---
 
     <Fact>
