@@ -1098,6 +1098,63 @@ Partial Public Class maincad
         Next
     End Sub
     ''' <summary>
+    ''' The quarter check of storeys 1 to 3 on the strips above. Side s: 0/1 the low/high X strips
+    ''' (Y walls: Y index 0/1, lists LY/RY), 2/3 the low/high Y strips (X walls: X index 0/1, lists
+    ''' DX/UX). Area MaxTakakuMenseki as tgk forms the wall-ratio area; required wall area ×
+    ''' JisinRyoku rounded up to 0.01 as toz does; existing wall the bearing walls (type 4) in the
+    ''' strip, Fix(factor × length × 10) / 100 each as tpb counts them, one row each in
+    ''' KabeJusokuData (0 position, 1 factor, 2 length, 3 amount, 5 wall element); the ratio
+    ''' existing / required cut to 0.01, 0 with nothing required, as the 床面積入力 tool forms it.
+    ''' </summary>
+    Private Sub CalcJusokuKabe()
+        Dim k, s, i, n, c, j As Integer
+        Dim a, h, sum, p, q1, q3, w1, w2, L, r As Double
+        Dim tbl(,) As Object
+        Dim lists() As Object = {mh.KabeJusokuData1LY, mh.KabeJusokuData1RY, mh.KabeJusokuData1DX, mh.KabeJusokuData1UX, mh.KabeJusokuData2LY, mh.KabeJusokuData2RY, mh.KabeJusokuData2DX, mh.KabeJusokuData2UX, mh.KabeJusokuData3LY, mh.KabeJusokuData3RY, mh.KabeJusokuData3DX, mh.KabeJusokuData3UX}
+        For k = 1 To 3
+            For s = 0 To 3
+                If mh.JusokuChk Then a = mh.TakakuMenseki(k, s) Else a = mh.JusokuTakakuMenseki(k, s)
+                a = a + mh.JusikuKoyaMenseki(k, s) + mh.JusikuBalMenseki(k, s)
+                If k = 1 Then a = a + Fix(mh.JusikuKoyaMensekiTA1(2, s) * 100) / 100 + Fix(mh.JusikuKoyaMensekiTA1(3, s) * 100) / 100
+                If k = 2 Then a = a + Fix(mh.JusikuKoyaMensekiTA2(3, s) * 100) / 100
+                ' The direct entries tgk keeps are taken as the areas: nothing else reads them.
+                If mh.TyokuKaberituMensekiChk Then a = mh.MaxKaberituMenseki(k, s)
+                mh.MaxTakakuMenseki(k, s) = a
+                ' The storey's own factor, as toz takes it: the per-row factors SonotaJisinRyoku have no source here.
+                h = Fix(a * mh.JisinRyoku(k) * 100 + 0.9) / 100
+                ' c: the column of a wall's position across the strips (x for sides 0/1); 3 - c runs along it.
+                c = If(s < 2, 1, 2)
+                If s < 2 Then w1 = mh.MaxWidthX1(k) : w2 = mh.MaxWidthX2(k) Else w1 = mh.MaxWidthY1(k) : w2 = mh.MaxWidthY2(k)
+                q1 = Math.Min(w1, w2) + Math.Abs(w2 - w1) / 4 : q3 = Math.Max(w1, w2) - Math.Abs(w2 - w1) / 4
+                tbl = lists((k - 1) * 4 + s)
+                Array.Clear(tbl, 0, tbl.Length)
+                sum = 0 : n = 0
+                For i = 1 To mh.LineCount
+                    If mh.CadData(i, 0) = 4 And Val(mh.CadData(i, 8)) = k And w1 <> w2 And Val(mh.CadData(i, c)) = Val(mh.CadData(i, c + 2)) Then
+                        p = Val(mh.CadData(i, c))
+                        If (s Mod 2 = 0 And p <= q1) Or (s Mod 2 = 1 And p >= q3) Then
+                            L = Math.Abs(Val(mh.CadData(i, 5 - c)) - Val(mh.CadData(i, 3 - c)))
+                            r = Fix(Val(mh.CadData(i, 9)) * L * 10) / 100
+                            sum = sum + r
+                            If n < 100 Then
+                                n = n + 1
+                                tbl(n, 0) = p : tbl(n, 1) = mh.CadData(i, 9) : tbl(n, 2) = L : tbl(n, 3) = r : tbl(n, 5) = mh.CadData(i, 15)
+                            End If
+                        End If
+                    End If
+                Next i
+                j = s Mod 2
+                If s < 2 Then
+                    mh.HituyoKabe1P4Y(k, j) = h : mh.SumKabe1P4Y(k, j) = sum
+                    mh.JusokuRituY(k, j) = If(h = 0, 0, Fix(sum / h * 100) / 100)
+                Else
+                    mh.HituyoKabe1P4X(k, j) = h : mh.SumKabe1P4X(k, j) = sum
+                    mh.JusokuRituX(k, j) = If(h = 0, 0, Fix(sum / h * 100) / 100)
+                End If
+            Next s
+        Next k
+    End Sub
+    ''' <summary>
     ''' Crossing points of the part outline s1x/s1y(0..3) with the strip line picked by Yax: 1-3
     ''' x = Quarter1, 11-13 x = Quarter3, 21-23 y = Quarter1, 31-33 y = Quarter3.
     ''' </summary>

@@ -1619,6 +1619,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Rebuilds the quarter-strip floor areas (JusokuTakakuMenseki, JusikuKaiMenseki1/2) after
     ''' tch, tci and tcj. CalcJusokuMenseki only adds to these tables, so they are cleared first.
+    ''' CalcJusokuKabe then runs the quarter check on them.
     ''' </summary>
     Private Sub tcn()
         Dim i, j As Integer
@@ -1634,6 +1635,7 @@ Partial Public Class maincad
             Next j
         Next i
         CalcJusokuMenseki()
+        CalcJusokuKabe()
     End Sub
 
     ''' <summary>

@@ -4,8 +4,7 @@ Imports mh = ma.mh
 ' The calculation rules of the check jobs on small hand-made inputs, one test per rule, each
 ' value worked out by hand from the rule as the code states it. Not reachable here: the
 ' eccentricity rule (tpa and keisan_kekka.HokoZenkaiHantei take each wall's length through the
-' Math member named by ml.Ґ) and the quarter ratios themselves (set only in radio handlers that
-' dispatch on CallByName(sender, ml.kff)).
+' Math member named by ml.Ґ).
 Public Class CalcRuleTests
     Public Sub New()
         Ui(AddressOf Harness.Reset)
@@ -52,6 +51,43 @@ Public Class CalcRuleTests
                Assert.Equal(0.41, CDbl(mh.JusokuKabeRitu(1, 0)), 6)
                Assert.Equal(Color.Blue, k.Label30.ForeColor)
                Assert.Equal(Color.Red, k.Label33.ForeColor)
+           End Sub)
+    End Sub
+
+    ' The quarter check (tcn: CalcJusokuMenseki, then CalcJusokuKabe) on one storey 8000 × 4000:
+    ' quarter lines x 2000/6000, y 1000/3000, so each end strip holds 8 m² of floor; the high-Y
+    ' strip also has 1.2345 m² of balcony. Required = area × 15 rounded up to 0.01; existing =
+    ' the walls in the strip, factor × length / 10 (a wall on the quarter line counts, one in the
+    ' middle does not).
+    <Fact>
+    Public Sub QuarterStripsRequiredAndExistingWalls()
+        Ui(Sub()
+               Dim f = MainWindow()
+               mh.LineCount = 0 : mh.Kaku4Count = 1 : mh.TakakuYukaCount = 0 : mh.Kaidate = 0
+               mh.JusokuChk = False : mh.TyokuKaberituMensekiChk = False
+               For Each t As Array In {mh.JusikuKoyaMenseki, mh.JusikuKoyaMensekiTA1, mh.JusikuKoyaMensekiTA2, mh.JusikuBalMenseki, mh.MaxWidthX1, mh.MaxWidthX2, mh.MaxWidthY1, mh.MaxWidthY2}
+                   Array.Clear(t, 0, t.Length)
+               Next
+               mh.MaxWidthX2(1) = 8000 : mh.MaxWidthY2(1) = 4000
+               mh.JusikuBalMenseki(1, 3) = 1.2345 : mh.JisinRyoku(1) = 15
+               Dim xy(,) As Double = {{0, 4000, 8000, 4000}, {8000, 4000, 8000, 0}, {8000, 0, 0, 0}, {0, 0, 0, 4000}}
+               For i = 0 To 3   ' floor quad from its top-left corner as the numeric entry stores it (11 kind, 12/13 width and depth)
+                   CheckTests.Row(2, xy(i, 0), xy(i, 1), xy(i, 2), xy(i, 3), 1, 1)
+                   mh.CadData(mh.LineCount, 11) = 1 : mh.CadData(mh.LineCount, 12) = 8000 : mh.CadData(mh.LineCount, 13) = 4000
+               Next
+               CheckTests.Wall(0, 0, 3640, 0, 2)          ' X wall, low-Y strip: 728
+               CheckTests.Wall(0, 1000, 910, 1000, 1)     ' X wall on the quarter line: 91
+               CheckTests.Wall(4000, 0, 4000, 4000, 3)    ' Y wall in the middle half
+               CheckTests.Wall(8000, 0, 8000, 2000, 1.5)  ' Y wall, high-X strip: 300
+               Invoke(f, "tcn")
+               Assert.Equal({8.0, 8.0, 8.0, 9.2345}, Enumerable.Range(0, 4).Select(Function(s) Math.Round(CDbl(mh.MaxTakakuMenseki(1, s)), 6)).ToArray())
+               ' 8 × 15 = 120; 9.2345 × 15 = 138.5175 -> 138.52.
+               Assert.Equal({120.0, 138.52, 120.0, 120.0}, {mh.HituyoKabe1P4X(1, 0), mh.HituyoKabe1P4X(1, 1), mh.HituyoKabe1P4Y(1, 0), mh.HituyoKabe1P4Y(1, 1)}.Select(Function(v) Math.Round(CDbl(v), 6)).ToArray())
+               Assert.Equal({819.0, 0.0, 0.0, 300.0}, {mh.SumKabe1P4X(1, 0), mh.SumKabe1P4X(1, 1), mh.SumKabe1P4Y(1, 0), mh.SumKabe1P4Y(1, 1)}.Select(Function(v) Math.Round(CDbl(v), 6)).ToArray())
+               ' 819 / 120 = 6.825 -> 6.82; 300 / 120 = 2.5.
+               Assert.Equal({6.82, 0.0, 0.0, 2.5}, {mh.JusokuRituX(1, 0), mh.JusokuRituX(1, 1), mh.JusokuRituY(1, 0), mh.JusokuRituY(1, 1)}.Select(Function(v) Math.Round(CDbl(v), 6)).ToArray())
+               ' The low-Y strip's wall list (DX): position, factor, length, amount; the list ends at a zero factor.
+               Assert.Equal({0.0, 2.0, 3640.0, 728.0, 1000.0, 1.0, 910.0, 91.0, 0.0}, {1, 2}.SelectMany(Function(n) Enumerable.Range(0, 4).Select(Function(c) CDbl(mh.KabeJusokuData1DX(n, c)))).Concat({CDbl(mh.KabeJusokuData1DX(3, 1))}).ToArray())
            End Sub)
     End Sub
 
