@@ -77,10 +77,76 @@ Public Class CheckTests
 
 
     <Fact>
+    Public Sub WallQuantityCheckShowsResults()
+        Ui(Sub()
+               Dim f = MainWindow()
+               Plan(f)
+               f.Label地震１階.Text = "15"   ' the seismic factor the reference table (SankozuSansyo) writes back
+               KabeChk6.My.MyProject.Forms.keisan_kekka = Nothing   ' a fresh window: Load runs once a window
+               mh.KekkaFormChk = 0
+               ' ToolStrip概要_Click dispatches on CallByName(sender, ml.kff) (hidden): Case 19 is run step by step.
+               mh.stuvwxy = mh.HozonCHK : mh.stuuwxy = mh.HozonCHK : mh.stuvvxy = mh.HozonCHK
+               mh.stuvxxy = mh.HozonCHK : mh.sttvwxy = mh.HozonCHK : mh.stuwwxy = mh.HozonCHK
+               For Each s In {"tcx", "tld", "tnt"} : Invoke(f, s) : Next
+               mh.Kaisu11 += 1
+               ' tpa stops at its late-bound Math call, whose member name is hidden (ml.Ґ): it is left out.
+               For Each s In {"tlm", "tcp", "tll", "toy", "tgj", "tpb", "tci", "tcj", "tch", "tcn", "tmn", "tmo", "tmp", "tdr", "tdq"}
+                   Invoke(f, s)
+               Next
+               Dim k = KabeChk6.My.MyProject.Forms.keisan_kekka
+               k.Show()
+               ' Load stops where Radio性能表示_CheckedChanged compares the hidden Tag of Radio一般計算 with 1.
+               TakeWindowFailure()
+               Assert.True(k.Visible And mh.KeisanKekkaFormChk)
+               Assert.Equal(13.2496, CDbl(mh.SumYukaMenseki(1)))
+               Assert.Equal(1456, CDbl(mh.SumKabeRyoX(1)))
+               Assert.Equal(1456, CDbl(mh.SumKabeRyoY(1)))
+               Assert.Equal(0, CDbl(mh.HensinRituX(1)))
+               ' cxw reads the storey through CallByName(sender, ml.kff) (hidden): its four-division panel is filled for storey 1.
+               SetField(k, "cxm", 1)
+               Invoke(k, "hyoujikanuri")
+               Assert.Equal(4, k.ListView10.Items.Count)
+               Assert.Equal(4, k.ListView13.Items.Count)
+               k.Hide()
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub JointNValuesOfTheList()
+        Ui(Sub()
+               Dim f = MainWindow()
+               Plan(f) : Axes()
+               KabeChk6.My.MyProject.Forms.SetugoKekka = Nothing   ' a fresh window: Load runs once a window
+               mh.HozonCHK = False   ' as after a save
+               Dim trial = mh.体験版Chk
+               mh.体験版Chk = True
+               Try
+                   ' The button is shown by the floor views, which dispatch through ml.kff (hidden): its handler is raised directly.
+                   Invoke(f, "Button接合金物一覧_Click", f.Button接合金物一覧, EventArgs.Empty)
+               Finally
+                   mh.体験版Chk = trial
+               End Try
+               Dim k = KabeChk6.My.MyProject.Forms.SetugoKekka
+               Assert.True(k.Visible And mh.SetugoKekkaKeisanCHK)
+               ' N = A1 × B1 − L = 2 × 0.8 − 0.4 at both corners of the last X axis (x = 3640).
+               Assert.Equal(1.2, CDbl(mh.KenkokuSetugo1(1, 11)), 6)
+               Assert.Equal(1.2, CDbl(mh.KenkokuSetugo1(2, 11)), 6)
+               ' Radio階_Click compares the hidden Tag of Radio１階 with 0: jjn, which it runs for storey 1, is run directly.
+               Invoke(k, "jjn")
+               Assert.NotNull(k.PictureBox1.Image)
+               ' Closing gives the main window back, but its main-window radio resets hang Mono inside Ui: the window is hidden and what the button disabled is enabled again.
+               k.Hide()
+               For Each m As ToolStripItem In f.MenuStrip1.Items : m.Enabled = True : Next
+               For Each c As Control In {f.Panel入力状態, f.GroupBox1, f.GroupBox2, f.Panel上下階枠, f.Button接合金物一覧, f.Panel座標面積, f.main_bord} : c.Enabled = True : Next
+           End Sub)
+    End Sub
+
+    <Fact>
     Public Sub JointCheckOpensList()
         Ui(Sub()
                Dim f = MainWindow()
                Plan(f) : Axes()
+               KabeChk6.My.MyProject.Forms.SetugoKekka = Nothing
                mh.KekkaFormChk = 1
                ' ToolStrip概要_Click dispatches on CallByName(sender, ml.kff) (hidden): Case 19 is run step by step.
                mh.stuvwxy = mh.HozonCHK : mh.stuuwxy = mh.HozonCHK : mh.stuvvxy = mh.HozonCHK
