@@ -134,7 +134,7 @@ Public Class CheckTests
                ' Radio階_Click compares the hidden Tag of Radio１階 with 0: jjn, which it runs for storey 1, is run directly.
                Invoke(k, "jjn")
                Assert.NotNull(k.PictureBox1.Image)
-               ' Closing gives the main window back, but its main-window radio resets hang Mono inside Ui: the window is hidden and what the button disabled is enabled again.
+               ' Closing gives the main window back, but the Application.DoEvents of its radio resets hangs Mono inside a Close: the window is hidden and what the button disabled is enabled again.
                k.Hide()
                For Each m As ToolStripItem In f.MenuStrip1.Items : m.Enabled = True : Next
                For Each c As Control In {f.Panel入力状態, f.GroupBox1, f.GroupBox2, f.Panel上下階枠, f.Button接合金物一覧, f.Panel座標面積, f.main_bord} : c.Enabled = True : Next
