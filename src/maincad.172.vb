@@ -76,7 +76,7 @@ Partial Public Class maincad
     ''' on), plus the slots only tgx reads: MensekiData at wXY(21000..22019), each part of the
     ''' fields tgy keeps ml.nko-joined at wXY(23000..23107), KakuSunpo(2, 0..1) at wXY(23110..23111)
     ''' (tgy's slots for them hold two counts), and the flags tgy reads as ml.mxc or
-    ''' ml.kjj as Booleans at wXY(23200..23211). HozonCHK is left as it is.
+    ''' ml.kjj as Booleans at wXY(23200..23211). Once written, the save flags are set as the loaders set them.
     ''' </summary>
     Public Sub savefileALL()
         Dim wData(36000), wXY(36000) As Object
@@ -324,6 +324,10 @@ Partial Public Class maincad
             FileOpen(iqa, wFile, OpenMode.Binary, OpenAccess.Write)
             FilePut(iqa, wData)
             FilePut(iqa, wXY)
+            ' Saved: the save flags are set as the loaders tgy and tgz set them.
+            HozonCHK = Not 体験版Chk
+            stuvwxy = HozonCHK : stuuwxy = HozonCHK : stuvvxy = HozonCHK
+            stuvxxy = HozonCHK : sttvwxy = HozonCHK : stuwwxy = HozonCHK
         Catch ex As Exception
             MessageBox.Show(ex.Message, ml.msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Finally

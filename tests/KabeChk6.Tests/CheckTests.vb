@@ -117,10 +117,15 @@ Public Class CheckTests
                Dim f = MainWindow()
                Plan(f) : Axes()
                KabeChk6.My.MyProject.Forms.SetugoKekka = Nothing   ' a fresh window: Load runs once a window
-               mh.HozonCHK = False   ' as after a save
                Dim trial = mh.体験版Chk
                mh.体験版Chk = True
                Try
+                   ' The button refuses an unsaved plan: it is saved through 上書き保存, which clears HozonCHK.
+                   mh.DATADRIVE = IO.Path.GetTempPath() : mh.FileName = "KabeChk6Joint.dat" : SetField(f, "iqk", 1)
+                   f.上書き保存ToolStripMenuItem.PerformClick()
+                   Assert.False(mh.HozonCHK)
+                   ' The button takes only the file names ml.npf … (hidden; the stand-in's "" can't be saved under).
+                   mh.FileName = ma.ml.npf()
                    ' The button is shown by the floor views, which dispatch through ml.kff (hidden): its handler is raised directly.
                    Invoke(f, "Button接合金物一覧_Click", f.Button接合金物一覧, EventArgs.Empty)
                Finally
