@@ -2,7 +2,9 @@ Imports mh = ma.mh
 
 ' The reference form SankozuSansyo as the main window opens it, on CheckTests' one-storey plan:
 ' the quick reference table (Sankozu 200) and the floor-stiffness specification list (Sankozu 100).
-' Mono raises Load again when Load sets ShowInTaskbar (RecreateHandle), so its lists fill twice.
+' Under Mono, Load's ShowInTaskbar = True recreates the window inside Load: Load runs a second time
+' and the first X window stays behind, whose later paints reach the disposed form. Each test sets
+' it before the form opens, so Load's setting changes nothing.
 Public Class ReferenceTests
     Public Sub New()
         Ui(AddressOf Reset)
@@ -10,15 +12,12 @@ Public Class ReferenceTests
 
     ' Shown and closed in one window message, the form is disposed while Mono still holds X events
     ' for it; they then reach it outside any handler and end the UI thread (the next Ui call waits
-    ' for ever). So opening and closing are separate Ui calls, with the events let through between;
-    ' a paint that still reaches the disposed form is Mono's and is taken here.
+    ' for ever). So opening and closing are separate Ui calls, with the events let through between.
     Private Shared Sub Settle()
         Ui(Sub()
                For i = 1 To 10
                    Application.DoEvents() : Threading.Thread.Sleep(50)
                Next
-               Dim late = TryCast(TakeWindowFailure(), ObjectDisposedException)
-               If late IsNot Nothing Then Assert.Equal(GetType(KabeChk6.SankozuSansyo).FullName, late.ObjectName)
            End Sub)
     End Sub
 
@@ -29,14 +28,15 @@ Public Class ReferenceTests
                f = MainWindow()
                CheckTests.Plan(f)
                mh.HayamiHyoChk = False
+               k = KabeChk6.My.MyProject.Forms.SankozuSansyo
+               k.ShowInTaskbar = True
                ' The button sits in Group多雪区域, which a grade-1 plan disables (MainCAD.25): its handler is called.
                Invoke(f, "Button早見表呼出_Click", f.Button早見表呼出, EventArgs.Empty)
-               k = KabeChk6.My.MyProject.Forms.SankozuSansyo
            End Sub)
         Settle()
         Ui(Sub()
                Assert.True(k.Group早見表ZEH.Visible)
-               Assert.True(k.ListBox3.Items.Count >= 15)
+               Assert.Equal(15, k.ListBox3.Items.Count)
                Assert.True(k.Radio階高3.Checked)   ' the 2900 storey height's band
                Assert.False(f.main_bord.Enabled)
                k.Close()   ' refused until the table is set
@@ -58,14 +58,15 @@ Public Class ReferenceTests
         Ui(Sub()
                Dim f = MainWindow()
                CheckTests.Plan(f)
+               k = KabeChk6.My.MyProject.Forms.SankozuSansyo
+               k.ShowInTaskbar = True
                ' The floor-stiffness mode that enables the item is entered through CallByName(sender, ml.kff) (hidden).
                Invoke(f, "床剛性一覧表ToolStripMenuItem_Click", f.床剛性一覧表ToolStripMenuItem, EventArgs.Empty)
-               k = KabeChk6.My.MyProject.Forms.SankozuSansyo
            End Sub)
         Settle()
         Ui(Sub()
                Assert.True(k.Group水平構面仕様.Visible)
-               Assert.True(k.ListView3.Items.Count >= 39)
+               Assert.Equal(39, k.ListView3.Items.Count)
                Assert.Equal(1, mh.SuiheiyukaNo)   ' the first specification, selected on opening
                k.ListView3.Items(0).Selected = False
                k.ListView3.Items(5).Selected = True
