@@ -67,7 +67,7 @@ Public Class ReferenceTests
         Ui(Sub()
                Assert.True(k.Group水平構面仕様.Visible)
                Assert.Equal(39, k.ListView3.Items.Count)
-               Assert.Equal(1, mh.SuiheiyukaNo)   ' the first specification, selected on opening
+               Assert.Equal(1, mh.SuiheiyukaNo)   ' the first specification, as Load sets it
                k.ListView3.Items(0).Selected = False
                k.ListView3.Items(5).Selected = True
                Assert.Equal(6, mh.SuiheiyukaNo)
