@@ -38,7 +38,15 @@ Public Module Harness
                                   AddHandler closer.Tick, AddressOf AnswerDialogs
                                   closer.Start()
                                   ready.Set()
-                                  Application.Run()
+                                  ' A message that fails outside a handler (Mono) ends Run: it fails the test and the loop goes on.
+                                  Do
+                                      Try
+                                          Application.Run()
+                                          Exit Do
+                                      Catch ex As Exception
+                                          windowFailure = ex
+                                      End Try
+                                  Loop
                               End Sub)
         uiThread.SetApartmentState(ApartmentState.STA)
         uiThread.IsBackground = True

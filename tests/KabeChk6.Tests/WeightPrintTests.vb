@@ -31,6 +31,8 @@ Public Class WeightPrintTests
         ' The window as the program leaves it after start (its FileNew stops early, see Printable);
         ' each test sets the inputs it reads.
         Dim f = MainWindow()
+        ' No plan extents left by another test: ter reaches its hidden Math call (ml.Ґ) for a storey with extents.
+        For Each w In {mh.MaxWidthX1, mh.MaxWidthX2, mh.MaxWidthY1, mh.MaxWidthY2} : Array.Clear(w, 0, w.Length) : Next
         Harness.Answer = DialogResult.OK
         Return f
     End Function
