@@ -616,7 +616,9 @@ Partial Public Class insatu
                             GoTo 目次印刷
                         End If
                         btg = 1
+                        PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                         e.HasMorePages = False
+                        Exit Sub
                 End Select
             End While
 
