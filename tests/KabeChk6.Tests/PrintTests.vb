@@ -1,0 +1,129 @@
+Imports System.Drawing.Printing
+Imports System.IO
+Imports System.Reflection
+Imports mh = ma.mh
+
+' J20 printed reports: the preview and the print of a project with walls on two floors.
+Public Class PrintTests
+    Private Shared ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "KabeChk6Print")
+
+    Public Sub New()
+        Directory.CreateDirectory(Folder)
+        Ui(AddressOf Harness.Reset)
+    End Sub
+
+    ' A left click on the drawing board at pixel (x, y).
+    Private Shared Sub Click(f As KabeChk6.maincad, x As Integer, y As Integer)
+        Dim a As New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)
+        For Each n In {"OnMouseDown", "OnMouseUp"}
+            GetType(Control).GetMethod(n, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.main_bord, New Object() {a})
+        Next
+    End Sub
+
+    ' A two-storey project (a floor quad and four walls drawn on each floor), saved and opened again
+    ' through the program's loader, then the 印刷 menu, behind the trial flag: the insatu window.
+    Private Shared Function Opened() As KabeChk6.insatu
+        Dim f = MainWindow()
+        CheckTests.Plan(f) : CheckTests.Axes()
+        mh.LineCount = 0 : mh.Kaku4Count = 0 : mh.drawFlag = False : mh.bDown = False
+        f.Radio２階建.Checked = True
+        ' The floor buttons (Cases 16-18 of ToolStrip概要_Click) dispatch on a hidden property name:
+        ' each floor's view is set as they set it; the floor tool (Case 29) and the wall tool (Case 31) as in DrawingTests.
+        For floor = 1 To 2
+            mh.Kaisu = floor
+            Invoke(f, "床データ復元取得")
+            SetField(f, "ioj", False)
+            f.GamenSaihyoji()
+            mh.WorkSentakuSyile = 0 : mh.WorkStyle = 3 : mh.SutiNyurokuData(16) = 0 : mh.SutiNyurokuData(17) = 0
+            mh.WorkLineCount = mh.LineCount
+            Click(f, 100, 100) : Click(f, 300, 300)
+            mh.WorkSentakuSyile = 1 : mh.WorkStyle = 9 : mh.KabeBairitu = 1
+            For Each xy In {({100, 100, 300, 100}), ({300, 100, 300, 300}), ({300, 300, 100, 300}), ({100, 300, 100, 100})}
+                mh.WorkLineCount = mh.LineCount
+                Click(f, xy(0), xy(1)) : Click(f, xy(2), xy(3))
+            Next
+        Next
+        mh.WorkSentakuSyile = 0 : mh.WorkStyle = 0
+        f.Text工事名称.Text = "試験邸"
+        Dim file = Path.Combine(Folder, "two.dat")
+        mh.DATADRIVE = Folder : mh.FileName = "two.dat"
+        SetField(f, "iqk", 1)
+        f.上書き保存ToolStripMenuItem.PerformClick()
+        mh.FileName = ""
+        mh.体験版Chk = True
+        ' Cleared as in a fresh licensed start (Harness.Reset sets them as the hidden-string start leaves them).
+        mh.stuvwxy = False : mh.stuuwxy = False : mh.stuvvxy = False : mh.stuvxxy = False : mh.sttvwxy = False : mh.stuwwxy = False
+        mh.FileChk = 1
+        SetField(f, "iqh", file)
+        Invoke(f, "tgx")
+        ' The seismic factors come from the reference-table window (SankozuSansyo), picked by the user.
+        f.Label地震１階.Text = "1" : f.Label地震２階.Text = "1"
+        ' The floor view (Cases 16-18, hidden dispatch as above) opens the print menu.
+        f.印刷ToolStripMenuItem.Enabled = True
+        Harness.Answer = FileJobTests.Yes
+        f.印刷ToolStripMenuItem.PerformClick()
+        Harness.Answer = DialogResult.OK
+        Return KabeChk6.My.MyProject.Forms.insatu
+    End Function
+
+    ' Ticks the report boxes whose pages need no hidden value. Left out: 平面図, 軸組 X/Y/斜め,
+    ' 性能水平構面, 性能床区画 (late-bound Math member ml.Ґ), 壁量計算 (Encoding.GetEncoding of a hidden
+    ' name), and 目次, 設計概要, 立面図, N値, 補足説明, 性能水平構面仕様, 性能耐力壁線, 性能火打構面, 性能胴差通し柱, whose pages run the
+    ' watermark test of btw against ml.nsq (書式設定4/6/11/12), which quits the program under the stand-in.
+    Private Shared Sub Choose(p As KabeChk6.insatu)
+        ' Each box's handler compares its Tag, a hidden value, and stops once the box is set.
+        For Each c In {p.Check表紙, p.Check壁量係数計算, p.Check柱の小径}
+            Try
+                c.Checked = True
+            Catch ex As InvalidCastException
+            End Try
+        Next
+    End Sub
+
+    ' Runs a print set, recording the section of each page as the dispatcher leaves it.
+    Private Shared Function Pages(doc As PrintDocument, p As KabeChk6.insatu, controller As PrintController) As List(Of Integer)
+        Dim seen As New List(Of Integer)
+        Dim record As PrintPageEventHandler = Sub(s, e) seen.Add(CInt(GetField(p, "表紙印刷順")))
+        AddHandler doc.PrintPage, record
+        doc.PrintController = controller
+        doc.Print()
+        RemoveHandler doc.PrintPage, record
+        Return seen
+    End Function
+
+    ' Renders the chosen set as the preview dialog renders it: Load stops where Radio原点ＤＦ's handler
+    ' compares the radio's Tag, a hidden value, and Buttonプレビュー dispatches on sender.Tag (hidden) too.
+    Private Shared Function Preview(p As KabeChk6.insatu) As List(Of Integer)
+        Choose(p)
+        Dim controller As New PreviewPrintController()
+        Dim seen = Pages(p.PrintDocument1, p, controller)
+        Assert.Equal(seen.Count, controller.GetPreviewPageInfo().Length)
+        Assert.False(mh.AP終了Chk)   ' no page quit the program
+        Return seen
+    End Function
+
+    <Fact>
+    Public Sub PreviewShowsTheChosenPages()
+        Ui(Sub()
+               Dim seen = Preview(Opened())
+               ' The section each page leaves for the next: the cover (1), the wall-factor table (6), the
+               ' column diameters of floors 1 and 2 (7), then the set's end (100) rather than the error page.
+               Assert.Equal({2, 7, 7, 100}, seen)
+           End Sub)
+    End Sub
+
+    ' The preview's print button prints the document the set handed over (PrintDocument4) to the
+    ' default printer, a CUPS PDF queue (.ci/run sets it up).
+    <Fact>
+    Public Sub PrintToThePdfPrinterGivesThePreviewPages()
+        Ui(Sub()
+               Dim p = Opened()
+               Dim previewed = Preview(p)
+               Dim doc = p.PrintPreviewDialog1.Document
+               Assert.Same(p.PrintDocument4, doc)
+               Assert.True(doc.PrinterSettings.IsValid, doc.PrinterSettings.PrinterName)
+               Dim printed = Pages(doc, p, New StandardPrintController())
+               Assert.Equal(previewed, printed)
+           End Sub)
+    End Sub
+End Class
