@@ -68,8 +68,9 @@ Public Class PrintTests
 
     ' Ticks the report boxes whose pages need no hidden value. Left out: 平面図, 軸組 X/Y/斜め,
     ' 性能水平構面, 性能床区画 (late-bound Math member ml.Ґ), 壁量計算 (Encoding.GetEncoding of a hidden
-    ' name), and 目次, 設計概要, 立面図, N値, 補足説明, 性能水平構面仕様, 性能耐力壁線, 性能火打構面, 性能胴差通し柱, whose pages run the
-    ' watermark test of btw against ml.nsq (書式設定4/6/11/12), which quits the program under the stand-in.
+    ' name), and 目次, 設計概要, 立面図, N値, 補足説明, 性能水平構面仕様, 性能耐力壁線, 性能火打構面 and
+    ' 性能胴差通し柱, whose pages run the watermark test of btw against ml.nsq (書式設定4/6/11/12),
+    ' which quits the program under the stand-in.
     Private Shared Sub Choose(p As KabeChk6.insatu)
         ' Each box's handler compares its Tag, a hidden value, and stops once the box is set.
         For Each c In {p.Check表紙, p.Check壁量係数計算, p.Check柱の小径}
