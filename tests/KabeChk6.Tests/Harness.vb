@@ -85,7 +85,7 @@ Public Module Harness
 
     ' Each test starts from the main window as the program leaves it after start: no other window
     ' open, the main window enabled, every tab page shown, unsaved (HozonCHK and its mirrors set,
-    ' as the start's file notice sets them), boxes answered OK.
+    ' as the start's file notice sets them), the trial flag off, boxes answered OK.
     Public Sub Reset()
         Dim f = MainWindow()
         For Each w As Form In Application.OpenForms.Cast(Of Form)().ToList()
@@ -102,7 +102,7 @@ Public Module Harness
         ma.mh.HozonCHK = True
         ma.mh.stuvwxy = True : ma.mh.stuuwxy = True : ma.mh.stuvvxy = True
         ma.mh.stuvxxy = True : ma.mh.sttvwxy = True : ma.mh.stuwwxy = True
-        ma.mh.ベタ基礎登録Chk = False
+        ma.mh.ベタ基礎登録Chk = False : ma.mh.体験版Chk = False
         Answer = DialogResult.OK
     End Sub
 

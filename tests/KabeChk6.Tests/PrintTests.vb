@@ -49,10 +49,10 @@ Public Class PrintTests
         mh.DATADRIVE = Folder : mh.FileName = "two.dat"
         SetField(f, "iqk", 1)
         f.上書き保存ToolStripMenuItem.PerformClick()
-        mh.FileName = ""
+        ' The print gate takes only the file names ml.npf … (hidden; the stand-in's "" can't be saved under).
+        mh.FileName = ma.ml.npf()
         mh.体験版Chk = True
-        ' Cleared as in a fresh licensed start (Harness.Reset sets them as the hidden-string start leaves them).
-        mh.stuvwxy = False : mh.stuuwxy = False : mh.stuvvxy = False : mh.stuvxxy = False : mh.sttvwxy = False : mh.stuwwxy = False
+        ' The loader clears HozonCHK and its mirrors for the licensed edition.
         mh.FileChk = 1
         SetField(f, "iqh", file)
         Invoke(f, "tgx")
