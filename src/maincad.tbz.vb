@@ -19026,6 +19026,7 @@ Partial Public Class maincad
         '
         'Group簡２床
         '
+        Me.Group簡２床.Controls.Add(Me.Button簡２床重量計)
         Me.Group簡２床.Controls.Add(Me.Text簡２床地荷重計)
         Me.Group簡２床.Controls.Add(Me.Label483)
         Me.Group簡２床.Controls.Add(Me.Text簡２床長荷重計)
@@ -19037,7 +19038,7 @@ Partial Public Class maincad
         Me.Group簡２床.Controls.Add(Me.Text簡２床荷重)
         Me.Group簡２床.Location = New System.Drawing.Point(333, 3)
         Me.Group簡２床.Name = "Group簡２床"
-        Me.Group簡２床.Size = New System.Drawing.Size(342, 71)
+        Me.Group簡２床.Size = New System.Drawing.Size(342, 98)
         Me.Group簡２床.Text = "簡２床"
         '
         'Text簡２床地荷重計
@@ -19104,6 +19105,7 @@ Partial Public Class maincad
         '
         'Group簡２壁
         '
+        Me.Group簡２壁.Controls.Add(Me.Button簡２壁重量計)
         Me.Group簡２壁.Controls.Add(Me.Text簡２壁開荷重)
         Me.Group簡２壁.Controls.Add(Me.Label482)
         Me.Group簡２壁.Controls.Add(Me.Radio簡２階外壁5)
@@ -19121,7 +19123,7 @@ Partial Public Class maincad
         Me.Group簡２壁.Controls.Add(Me.Radio簡２階外壁1)
         Me.Group簡２壁.Location = New System.Drawing.Point(3, 80)
         Me.Group簡２壁.Name = "Group簡２壁"
-        Me.Group簡２壁.Size = New System.Drawing.Size(342, 118)
+        Me.Group簡２壁.Size = New System.Drawing.Size(342, 145)
         Me.Group簡２壁.Text = "簡２壁"
         '
         'Text簡２壁開荷重
@@ -19236,6 +19238,9 @@ Partial Public Class maincad
         '
         'Group簡Ｒ階屋根
         '
+        Me.Group簡Ｒ階屋根.Controls.Add(Me.Button簡Ｒ屋根重量計算)
+        Me.Group簡Ｒ階屋根.Controls.Add(Me.Button簡屋根面積複写)
+        Me.Group簡Ｒ階屋根.Controls.Add(Me.Check簡未計算)
         Me.Group簡Ｒ階屋根.Controls.Add(Me.Label477)
         Me.Group簡Ｒ階屋根.Controls.Add(Me.Text簡Ｒ荷重合計)
         Me.Group簡Ｒ階屋根.Controls.Add(Me.Text簡Ｒ断熱荷重)
@@ -19271,7 +19276,7 @@ Partial Public Class maincad
         Me.Group簡Ｒ階屋根.Controls.Add(Me.Label487)
         Me.Group簡Ｒ階屋根.Location = New System.Drawing.Point(3, 204)
         Me.Group簡Ｒ階屋根.Name = "Group簡Ｒ階屋根"
-        Me.Group簡Ｒ階屋根.Size = New System.Drawing.Size(779, 121)
+        Me.Group簡Ｒ階屋根.Size = New System.Drawing.Size(779, 148)
         Me.Group簡Ｒ階屋根.Text = "簡Ｒ階屋根"
         '
         'Label477
@@ -19810,6 +19815,7 @@ Partial Public Class maincad
         '
         'Group簡ベタ基礎
         '
+        Me.Group簡ベタ基礎.Controls.Add(Me.Button簡ベタ基礎立上り長計算)
         Me.Group簡ベタ基礎.Controls.Add(Me.Text簡ベタ基礎立上り重量計)
         Me.Group簡ベタ基礎.Controls.Add(Me.Label556)
         Me.Group簡ベタ基礎.Controls.Add(Me.Button簡易地耐力登録8)
@@ -19839,7 +19845,7 @@ Partial Public Class maincad
         Me.Group簡ベタ基礎.Controls.Add(Me.Label566)
         Me.Group簡ベタ基礎.Location = New System.Drawing.Point(3, 437)
         Me.Group簡ベタ基礎.Name = "Group簡ベタ基礎"
-        Me.Group簡ベタ基礎.Size = New System.Drawing.Size(785, 104)
+        Me.Group簡ベタ基礎.Size = New System.Drawing.Size(785, 131)
         Me.Group簡ベタ基礎.Text = "簡ベタ基礎"
         '
         'Text簡ベタ基礎立上り重量計
@@ -20030,6 +20036,7 @@ Partial Public Class maincad
         '
         'Group簡１床
         '
+        Me.Group簡１床.Controls.Add(Me.Button簡１床重量計)
         Me.Group簡１床.Controls.Add(Me.Text簡１床面積)
         Me.Group簡１床.Controls.Add(Me.Label548)
         Me.Group簡１床.Controls.Add(Me.Label簡１床地重量)
@@ -20046,7 +20053,7 @@ Partial Public Class maincad
         Me.Group簡１床.Controls.Add(Me.Text簡１床荷重)
         Me.Group簡１床.Location = New System.Drawing.Point(3, 547)
         Me.Group簡１床.Name = "Group簡１床"
-        Me.Group簡１床.Size = New System.Drawing.Size(374, 96)
+        Me.Group簡１床.Size = New System.Drawing.Size(374, 123)
         Me.Group簡１床.Text = "簡１床"
         '
         'Text簡１床面積
@@ -20151,6 +20158,7 @@ Partial Public Class maincad
         '
         'Group簡１壁
         '
+        Me.Group簡１壁.Controls.Add(Me.Button簡１壁重量計)
         Me.Group簡１壁.Controls.Add(Me.Text簡１壁床面積)
         Me.Group簡１壁.Controls.Add(Me.Label540)
         Me.Group簡１壁.Controls.Add(Me.Label簡１壁重量)
@@ -20172,7 +20180,7 @@ Partial Public Class maincad
         Me.Group簡１壁.Controls.Add(Me.Radio簡１階外壁1)
         Me.Group簡１壁.Location = New System.Drawing.Point(383, 547)
         Me.Group簡１壁.Name = "Group簡１壁"
-        Me.Group簡１壁.Size = New System.Drawing.Size(346, 140)
+        Me.Group簡１壁.Size = New System.Drawing.Size(346, 167)
         Me.Group簡１壁.Text = "簡１壁"
         '
         'Text簡１壁床面積
@@ -20317,6 +20325,7 @@ Partial Public Class maincad
         '
         'Group簡１屋根
         '
+        Me.Group簡１屋根.Controls.Add(Me.Button簡１屋根重量計)
         Me.Group簡１屋根.Controls.Add(Me.Text簡１屋根面積)
         Me.Group簡１屋根.Controls.Add(Me.Label519)
         Me.Group簡１屋根.Controls.Add(Me.Text簡１小屋長荷重計)
@@ -20351,7 +20360,7 @@ Partial Public Class maincad
         Me.Group簡１屋根.Controls.Add(Me.Radio簡１階屋根1)
         Me.Group簡１屋根.Location = New System.Drawing.Point(3, 693)
         Me.Group簡１屋根.Name = "Group簡１屋根"
-        Me.Group簡１屋根.Size = New System.Drawing.Size(754, 118)
+        Me.Group簡１屋根.Size = New System.Drawing.Size(754, 145)
         Me.Group簡１屋根.Text = "簡１屋根"
         '
         'Text簡１屋根面積
@@ -20604,16 +20613,7 @@ Partial Public Class maincad
         Me.Group簡２バ.Controls.Add(Me.Label489)
         Me.Group簡２バ.Controls.Add(Me.Text簡２床面積)
         Me.Group簡２バ.Controls.Add(Me.Label517)
-        Me.Group簡２バ.Controls.Add(Me.Button簡１床重量計)
-        Me.Group簡２バ.Controls.Add(Me.Button簡１壁重量計)
-        Me.Group簡２バ.Controls.Add(Me.Button簡１屋根重量計)
         Me.Group簡２バ.Controls.Add(Me.Button簡２バル重量計)
-        Me.Group簡２バ.Controls.Add(Me.Button簡屋根面積複写)
-        Me.Group簡２バ.Controls.Add(Me.Button簡Ｒ屋根重量計算)
-        Me.Group簡２バ.Controls.Add(Me.Button簡２壁重量計)
-        Me.Group簡２バ.Controls.Add(Me.Button簡２床重量計)
-        Me.Group簡２バ.Controls.Add(Me.Button簡ベタ基礎立上り長計算)
-        Me.Group簡２バ.Controls.Add(Me.Check簡未計算)
         Me.Group簡２バ.Controls.Add(Me.Label491)
         Me.Group簡２バ.Controls.Add(Me.Text簡２バ積雪荷重2)
         Me.Group簡２バ.Controls.Add(Me.Text簡２バ積雪量)
@@ -20775,21 +20775,21 @@ Partial Public Class maincad
         '
         'Button簡１床重量計
         '
-        Me.Button簡１床重量計.Location = New System.Drawing.Point(468, 44)
+        Me.Button簡１床重量計.Location = New System.Drawing.Point(278, 92)
         Me.Button簡１床重量計.Name = "Button簡１床重量計"
         Me.Button簡１床重量計.Size = New System.Drawing.Size(88, 23)
         Me.Button簡１床重量計.Text = "簡１床重量計"
         '
         'Button簡１壁重量計
         '
-        Me.Button簡１壁重量計.Location = New System.Drawing.Point(562, 44)
+        Me.Button簡１壁重量計.Location = New System.Drawing.Point(250, 136)
         Me.Button簡１壁重量計.Name = "Button簡１壁重量計"
         Me.Button簡１壁重量計.Size = New System.Drawing.Size(88, 23)
         Me.Button簡１壁重量計.Text = "簡１壁重量計"
         '
         'Button簡１屋根重量計
         '
-        Me.Button簡１屋根重量計.Location = New System.Drawing.Point(656, 44)
+        Me.Button簡１屋根重量計.Location = New System.Drawing.Point(646, 114)
         Me.Button簡１屋根重量計.Name = "Button簡１屋根重量計"
         Me.Button簡１屋根重量計.Size = New System.Drawing.Size(100, 23)
         Me.Button簡１屋根重量計.Text = "簡１屋根重量計"
@@ -20803,42 +20803,42 @@ Partial Public Class maincad
         '
         'Button簡屋根面積複写
         '
-        Me.Button簡屋根面積複写.Location = New System.Drawing.Point(112, 73)
+        Me.Button簡屋根面積複写.Location = New System.Drawing.Point(553, 117)
         Me.Button簡屋根面積複写.Name = "Button簡屋根面積複写"
         Me.Button簡屋根面積複写.Size = New System.Drawing.Size(100, 23)
         Me.Button簡屋根面積複写.Text = "簡屋根面積複写"
         '
         'Button簡Ｒ屋根重量計算
         '
-        Me.Button簡Ｒ屋根重量計算.Location = New System.Drawing.Point(218, 73)
+        Me.Button簡Ｒ屋根重量計算.Location = New System.Drawing.Point(659, 117)
         Me.Button簡Ｒ屋根重量計算.Name = "Button簡Ｒ屋根重量計算"
         Me.Button簡Ｒ屋根重量計算.Size = New System.Drawing.Size(112, 23)
         Me.Button簡Ｒ屋根重量計算.Text = "簡Ｒ屋根重量計算"
         '
         'Button簡２壁重量計
         '
-        Me.Button簡２壁重量計.Location = New System.Drawing.Point(336, 73)
+        Me.Button簡２壁重量計.Location = New System.Drawing.Point(246, 114)
         Me.Button簡２壁重量計.Name = "Button簡２壁重量計"
         Me.Button簡２壁重量計.Size = New System.Drawing.Size(88, 23)
         Me.Button簡２壁重量計.Text = "簡２壁重量計"
         '
         'Button簡２床重量計
         '
-        Me.Button簡２床重量計.Location = New System.Drawing.Point(430, 73)
+        Me.Button簡２床重量計.Location = New System.Drawing.Point(246, 67)
         Me.Button簡２床重量計.Name = "Button簡２床重量計"
         Me.Button簡２床重量計.Size = New System.Drawing.Size(88, 23)
         Me.Button簡２床重量計.Text = "簡２床重量計"
         '
         'Button簡ベタ基礎立上り長計算
         '
-        Me.Button簡ベタ基礎立上り長計算.Location = New System.Drawing.Point(524, 73)
+        Me.Button簡ベタ基礎立上り長計算.Location = New System.Drawing.Point(629, 100)
         Me.Button簡ベタ基礎立上り長計算.Name = "Button簡ベタ基礎立上り長計算"
         Me.Button簡ベタ基礎立上り長計算.Size = New System.Drawing.Size(148, 23)
         Me.Button簡ベタ基礎立上り長計算.Text = "簡ベタ基礎立上り長計算"
         '
         'Check簡未計算
         '
-        Me.Check簡未計算.Location = New System.Drawing.Point(678, 73)
+        Me.Check簡未計算.Location = New System.Drawing.Point(479, 117)
         Me.Check簡未計算.Name = "Check簡未計算"
         Me.Check簡未計算.AutoSize = True
         Me.Check簡未計算.Size = New System.Drawing.Size(68, 16)

@@ -55,11 +55,7 @@ Public Class WeightPrintTests
                Assert.Equal("200", f.Label柱負担内壁荷重１階.Text)
 
                ' Simple building weight of a one-storey house: roof area times the sum of the roof loads,
-               ' then the total. The view puts the roof button in Group簡２バ, which the one-storey layout
-               ' hides (the New job leaves one), so the two-storey layout shows it and Kaidate is set back.
-               ' The layout shows the storey heights of the settings, as a settings file holds them.
-               mh.KankyoSettei(311) = "2900" : mh.KankyoSettei(312) = "2900"
-               f.Radio２階建.Checked = True : mh.Kaidate = 0
+               ' then the total.
                f.Text簡Ｒ屋根面積.Text = "50" : f.Text簡Ｒ小屋面積.Text = "10"
                f.Text簡Ｒ小屋荷重.Text = "0.5" : f.Text簡Ｒ小屋長積載.Text = "0.1"
                f.Text簡Ｒ屋根荷重.Text = "0.98" : f.Text簡Ｒ太陽荷重.Text = "0.2"
