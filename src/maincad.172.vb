@@ -324,16 +324,23 @@ Partial Public Class maincad
             FileOpen(iqa, wFile, OpenMode.Binary, OpenAccess.Write)
             FilePut(iqa, wData)
             FilePut(iqa, wXY)
-            ' Saved: the save flags are set as the loaders tgy and tgz set them.
-            HozonCHK = Not 体験版Chk
-            stuvwxy = HozonCHK : stuuwxy = HozonCHK : stuvvxy = HozonCHK
-            stuvxxy = HozonCHK : sttvwxy = HozonCHK : stuwwxy = HozonCHK
+            保存フラグ設定()
         Catch ex As Exception
             MessageBox.Show(ex.Message, ml.msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Finally
             FileClose(iqa)
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' The save flags once a file is read or written, as tgy and tgz set them: HozonCHK cleared,
+    ''' then set again while 体験版Chk is False; the six mirrors take its value.
+    ''' </summary>
+    Private Sub 保存フラグ設定()
+        HozonCHK = Not 体験版Chk
+        stuvwxy = HozonCHK : stuuwxy = HozonCHK : stuvvxy = HozonCHK
+        stuvxxy = HozonCHK : sttvwxy = HozonCHK : stuwwxy = HozonCHK
     End Sub
 
     ''' <summary>
@@ -707,17 +714,7 @@ Partial Public Class maincad
         Panel設計概要.Visible = True
         iix = False
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
-        ' The save flags are set as tgy and tgz set them: cleared, then set for the full edition.
-        HozonCHK = False
-        If 体験版Chk = False Then
-            HozonCHK = True
-        End If
-        stuvwxy = HozonCHK
-        stuuwxy = HozonCHK
-        stuvvxy = HozonCHK
-        stuvxxy = HozonCHK
-        sttvwxy = HozonCHK
-        stuwwxy = HozonCHK
+        保存フラグ設定()
         GaiyoSetteiCHK = False
         JUNKabeSetteiCHK = False
         Exit Sub
