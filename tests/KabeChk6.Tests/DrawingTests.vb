@@ -27,7 +27,7 @@ Public Class DrawingTests
     End Function
 
     ' A left click on the board, pressed and released at pixel (x, y).
-    Private Sub Click(f As KabeChk6.maincad, x As Integer, y As Integer)
+    Friend Shared Sub Click(f As KabeChk6.maincad, x As Integer, y As Integer)
         Dim a As New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)
         Dim raise = Function(n As String) GetType(Control).GetMethod(n, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.main_bord, New Object() {a})
         raise("OnMouseDown")
@@ -36,19 +36,19 @@ Public Class DrawingTests
 
     ' The wall tool (壁10, Case 31 of RadioButton等分割_CheckedChanged; the radio's case is read
     ' through a hidden property name): mode 1, WorkStyle 9.
-    Private Sub WallTool()
+    Friend Shared Sub WallTool()
         mh.WorkSentakuSyile = 1 : mh.WorkStyle = 9 : mh.KabeBairitu = 1
         mh.WorkLineCount = mh.LineCount
     End Sub
 
     ' A figure drawn by two clicks (walls, quasi-walls, rectangles): one point, then the other.
-    Private Sub TwoClicks(f As KabeChk6.maincad, x1 As Integer, y1 As Integer, x2 As Integer, y2 As Integer)
+    Friend Shared Sub TwoClicks(f As KabeChk6.maincad, x1 As Integer, y1 As Integer, x2 As Integer, y2 As Integer)
         Click(f, x1, y1)
         Click(f, x2, y2)
     End Sub
 
     ' The rectangular floor tool (四角床, Case 29, read through the same hidden name): mode 0, WorkStyle 3.
-    Private Sub FloorTool()
+    Friend Shared Sub FloorTool()
         mh.WorkSentakuSyile = 0 : mh.WorkStyle = 3 : mh.SutiNyurokuData(16) = 0 : mh.SutiNyurokuData(17) = 0
         mh.WorkLineCount = mh.LineCount
     End Sub

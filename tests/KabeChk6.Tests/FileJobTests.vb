@@ -88,7 +88,7 @@ Public Class FileJobTests
 
     ' Opens a project as 開く does after its dialog: the loader reads iqh (ファイル読込's extension
     ' test compares with a hidden value, so the test hands the file to tgx itself).
-    Private Shared Sub OpenProject(f As KabeChk6.maincad, file As String)
+    Friend Shared Sub OpenProject(f As KabeChk6.maincad, file As String)
         mh.FileChk = 1
         SetField(f, "iqh", file)
         Invoke(f, "tgx")

@@ -1,6 +1,5 @@
 Imports System.Drawing.Printing
 Imports System.IO
-Imports System.Reflection
 Imports mh = ma.mh
 
 ' J20 printed reports: the preview and the print of a project with walls on two floors.
@@ -10,14 +9,6 @@ Public Class PrintTests
     Public Sub New()
         Directory.CreateDirectory(Folder)
         Ui(AddressOf Harness.Reset)
-    End Sub
-
-    ' A left click on the drawing board at pixel (x, y).
-    Private Shared Sub Click(f As KabeChk6.maincad, x As Integer, y As Integer)
-        Dim a As New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)
-        For Each n In {"OnMouseDown", "OnMouseUp"}
-            GetType(Control).GetMethod(n, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.main_bord, New Object() {a})
-        Next
     End Sub
 
     ' A two-storey project (a floor quad and four walls drawn on each floor), saved and opened again
@@ -34,13 +25,9 @@ Public Class PrintTests
             Invoke(f, "床データ復元取得")
             SetField(f, "ioj", False)
             f.GamenSaihyoji()
-            mh.WorkSentakuSyile = 0 : mh.WorkStyle = 3 : mh.SutiNyurokuData(16) = 0 : mh.SutiNyurokuData(17) = 0
-            mh.WorkLineCount = mh.LineCount
-            Click(f, 100, 100) : Click(f, 300, 300)
-            mh.WorkSentakuSyile = 1 : mh.WorkStyle = 9 : mh.KabeBairitu = 1
+            DrawingTests.FloorTool() : DrawingTests.TwoClicks(f, 100, 100, 300, 300)
             For Each xy In {({100, 100, 300, 100}), ({300, 100, 300, 300}), ({300, 300, 100, 300}), ({100, 300, 100, 100})}
-                mh.WorkLineCount = mh.LineCount
-                Click(f, xy(0), xy(1)) : Click(f, xy(2), xy(3))
+                DrawingTests.WallTool() : DrawingTests.TwoClicks(f, xy(0), xy(1), xy(2), xy(3))
             Next
         Next
         mh.WorkSentakuSyile = 0 : mh.WorkStyle = 0
@@ -53,9 +40,7 @@ Public Class PrintTests
         mh.FileName = ma.ml.npf()
         mh.体験版Chk = True
         ' The loader clears HozonCHK and its mirrors for the licensed edition.
-        mh.FileChk = 1
-        SetField(f, "iqh", file)
-        Invoke(f, "tgx")
+        FileJobTests.OpenProject(f, file)
         ' The seismic factors come from the reference-table window (SankozuSansyo), picked by the user.
         f.Label地震１階.Text = "1" : f.Label地震２階.Text = "1"
         ' The floor view (Cases 16-18, hidden dispatch as above) opens the print menu.
