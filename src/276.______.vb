@@ -142,8 +142,8 @@ Partial Public Class maincad
             Exit Sub
         End If
         Text制震金具名.Text = ma.mh.KankyoSettei(360)
-        Text制震壁量１.Text = Format(ma.mh.KankyoSettei(361), ma.ml.җ)
-        Text制震壁量２.Text = Format(ma.mh.KankyoSettei(362), ma.ml.җ)
+        Text制震壁量１.Text = Format(Val(ma.mh.KankyoSettei(361)), ma.ml.җ)
+        Text制震壁量２.Text = Format(Val(ma.mh.KankyoSettei(362)), ma.ml.җ)
     End Sub
 
     Private Sub Button制震登録_Click(sender As System.Object, e As System.EventArgs) Handles Button制震登録.Click
