@@ -49,6 +49,7 @@ Partial Public Class insatu
         fontsize = 12
         ' The page unit is millimetres from here on, so MeasureString sizes and every offset below
         ' are in mm.
+        DBfont.Dispose()
         DBfont = New Font(mh.InsatuFont, fontsize, FontStyle.Regular)
         ' btv is set only when bpn is 2 or 3. Any other bpn prints whatever btv already held as
         ' the title.
@@ -61,6 +62,7 @@ Partial Public Class insatu
         gr.DrawString(btv, DBfont, Brushes.Black, sgx, sgy)
 
         fontsize = 9
+        DBfont.Dispose()
         DBfont = New Font(mh.InsatuFont, fontsize, FontStyle.Regular)
         ' 0.2 is a line width in mm because of the page unit.
         DBpen.Width = 0.2
@@ -246,6 +248,9 @@ Partial Public Class insatu
             gr.DrawString(btv, DBfont, Brushes.Black, sgx, sgy)
         End If
 
+        DBfont.Dispose()
+        DBpen.Dispose()
+        DBbrush.Dispose()
     End Sub
 
 End Class
