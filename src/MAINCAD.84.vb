@@ -31,6 +31,8 @@ Partial Public Class maincad
         stringF = New StringFormat()
         myPen = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
         myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(245, 255, 255)))
+        myPen.Dispose()
+        myBrush.Dispose()
 
         myPen = New Pen(ColorTranslator.FromOle(RGB(204, 153, 102)))
         myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(204, 153, 102)))
@@ -143,6 +145,7 @@ Partial Public Class maincad
                     If (mh.scaleFactor > 0.04) Then
                         it3 = Fix(it3 * 0.04 / mh.scaleFactor)
                     End If
+                    myFont.Dispose()
                     myFont = New System.Drawing.Font(ml.Ό, it3, FontStyle.Bold)
 
                     ' The label centre is the midpoint of the extent. For example, wxx1 = 1000 and
@@ -161,5 +164,9 @@ Partial Public Class maincad
                 End If
             Next mj
         End If
+        myFont.Dispose()
+        stringF.Dispose()
+        myPen.Dispose()
+        myBrush.Dispose()
     End Sub
 End Class
