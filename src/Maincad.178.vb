@@ -46,7 +46,7 @@ Partial Public Class maincad
                     ElseIf kazu = 2 Then
                         JYOU(1) = ma.mh.CadData(j, 1)
                         JYOUstr(1) = ma.mh.CadData(j, 2)
-                    Else
+                    ElseIf kazu = 3 Then
                         ' A label is only written once at least three outline rows have been
                         ' collected, so an outline with fewer than three matching rows gets no
                         ' label.
