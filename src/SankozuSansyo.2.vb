@@ -19,6 +19,7 @@ Partial Public Class SankozuSansyo
                 If ma.mh.HayamiHyoChk = False Then
                     MessageBox.Show(ma.ml.mjo(), ma.ml.ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                     e.Cancel = True
+                    Exit Sub
                 End If
             End If
         End If
@@ -115,6 +116,7 @@ Partial Public Class SankozuSansyo
     Private Sub DataGrid_setup()
 
         ListView1.Items.Clear()
+        ListView1.Columns.Clear()
 
         ' The first column holds the item's own text, which is always empty. At width 1 it stays
         ' out of sight, so the row label shows in the second column.
