@@ -335,7 +335,9 @@ ErrIPPAN:
 
         For Ni = 1 To SinCount
             If SinData(Ni, 0) = 1 Then
-                My.Forms.maincad.ListBox2.Items.Add(SinData(Ni, 1) * 10 + 500000)
+                If Not My.Forms.maincad.ListBox2.Items.Contains(CDbl(SinData(Ni, 1) * 10 + 500000)) Then
+                    My.Forms.maincad.ListBox2.Items.Add(CDbl(SinData(Ni, 1) * 10 + 500000))
+                End If
             End If
         Next Ni
 
@@ -346,13 +348,18 @@ ErrIPPAN:
 
             For Ii = 0 To My.Forms.maincad.ListBox2.Items.Count - 1
                 For Ni = 1 To SinCount
-                    ' If two X lines share a coordinate, each of their keys matches both lines, so
-                    ' the grid gets duplicate rows.
+                    ' If two X lines share a coordinate, they share one key, and that key matches
+                    ' both lines. A line whose number an earlier line at that coordinate already
+                    ' has gets no second row, since Button通芯変更 renames by number.
                     If SinData(Ni, 0) = 1 And SinData(Ni, 1) = (Val(My.Forms.maincad.ListBox2.Items(Ii).ToString()) - 500000) / 10 Then
+                        For SinNO = 1 To Ni - 1
+                            If SinData(SinNO, 0) = 1 And SinData(SinNO, 1) = SinData(Ni, 1) And SinData(SinNO, 9) = SinData(Ni, 9) Then Exit For
+                        Next SinNO
 
                         ' A name equal to ml.kfb is shown as an empty cell rather than
                         ' that value.
-                        If SinData(Ni, 18) = ml.kfb Then
+                        If SinNO < Ni Then
+                        ElseIf SinData(Ni, 18) = ml.kfb Then
                             DataGridView任意Ｘ.Rows.Add(ml.kjh & SinData(Ni, 9), "")
                         Else
                             DataGridView任意Ｘ.Rows.Add(ml.kjh & SinData(Ni, 9), SinData(Ni, 18))
@@ -366,7 +373,9 @@ ErrIPPAN:
 
         For Ni = 1 To SinCount
             If SinData(Ni, 0) = 2 Then
-                My.Forms.maincad.ListBox2.Items.Add(SinData(Ni, 2) * 10 + 500000)
+                If Not My.Forms.maincad.ListBox2.Items.Contains(CDbl(SinData(Ni, 2) * 10 + 500000)) Then
+                    My.Forms.maincad.ListBox2.Items.Add(CDbl(SinData(Ni, 2) * 10 + 500000))
+                End If
             End If
         Next Ni
 
@@ -375,7 +384,11 @@ ErrIPPAN:
         For Ii = 0 To My.Forms.maincad.ListBox2.Items.Count - 1
             For Ni = 1 To SinCount
                 If SinData(Ni, 0) = 2 And SinData(Ni, 2) = (Val(My.Forms.maincad.ListBox2.Items(Ii).ToString()) - 500000) / 10 Then
-                    If SinData(Ni, 18) = ml.kfb Then
+                    For SinNO = 1 To Ni - 1
+                        If SinData(SinNO, 0) = 2 And SinData(SinNO, 2) = SinData(Ni, 2) And SinData(SinNO, 9) = SinData(Ni, 9) Then Exit For
+                    Next SinNO
+                    If SinNO < Ni Then
+                    ElseIf SinData(Ni, 18) = ml.kfb Then
                         DataGridView任意Ｙ.Rows.Add(ml.kji & SinData(Ni, 9), "")
                     Else
                         DataGridView任意Ｙ.Rows.Add(ml.kji & SinData(Ni, 9), SinData(Ni, 18))
