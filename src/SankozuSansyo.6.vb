@@ -154,12 +154,12 @@ Partial Public Class SankozuSansyo
                     Text柱負担１階壁量11.Text = w
                     FlagW = 1
                 End If
-                ' A change here does not set FlagW, so on its own it shows no message, but the
-                ' message still includes this value.
+                ' A change here also sets FlagW, and the message includes this value.
                 w = Fix(Val(Text柱負担１階壁量2.Text) * Val(Text柱負担Z.Text) + 0.999)
                 If Val(Text柱負担１階壁量12.Text) = w Then
                 Else
                     Text柱負担１階壁量12.Text = w
+                    FlagW = 1
                 End If
                 If FlagW = 1 Then
                     MessageBox.Show(ml.ErM478 + Text柱負担２階壁量21.Text + _
