@@ -51,7 +51,9 @@ Partial Public Class SetugoKekka
         ' A new bitmap sized to the current box replaces the image on every call, and g draws into
         ' it.
         myBitmap = New Bitmap(PictureBox1.Width, PictureBox1.Height)
+        Dim oldImage As Image = PictureBox1.Image
         PictureBox1.Image = myBitmap
+        If oldImage IsNot Nothing Then oldImage.Dispose()
         g = Graphics.FromImage(PictureBox1.Image)
         g.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAliasGridFit
         y = 7
@@ -196,6 +198,7 @@ nextline:
                         iti3 = ma.mh.SumiHashira1(j, i)
                     End If
                     If iti3 = ma.ml.lnv Then
+                        myPen.Dispose()
                         myPen = New Pen(ColorTranslator.FromOle(RGB(0, 0, 255)))
                         ' The frame is inset within the cell. For j = 1, i = 1 it runs from x 54
                         ' to 87 and from y + 22 to y + 52, inside the cell at 50–90 and y + 20 to
@@ -216,6 +219,7 @@ nextline:
                         iti3 = ma.mh.SumiHashira2(j, i)
                     End If
                     If iti3 = ma.ml.lnv Then
+                        myPen.Dispose()
                         myPen = New Pen(ColorTranslator.FromOle(RGB(0, 0, 255)))
                         g.DrawLine(myPen, 54 + (j - 1) * 40, y + 22 + (i - 1) * 34, 47 + j * 40, y + 22 + (i - 1) * 34)
                         g.DrawLine(myPen, 54 + (j - 1) * 40, y + 18 + i * 34, 47 + j * 40, y + 18 + i * 34)
@@ -257,6 +261,7 @@ nextline:
                     End If
                     ' A cell with an empty Hyo3Kekka1 heading gets a red cross, any other cell a
                     ' black one. The two diagonals span the whole 40 × 34 cell.
+                    myPen.Dispose()
                     If ma.mh.Hyo3Kekka1(j + 1, i + 1) = "" Then
                         myPen = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
                     Else
@@ -285,6 +290,7 @@ Nextcell:
                         GoTo Nextcell2
                     End If
                     ' In this branch crosses are always black.
+                    myPen.Dispose()
                     myPen = New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
                     g.DrawLine(myPen, 50 + (j - 1) * 40, y + 20 + (i - 1) * 34, 50 + j * 40, y + 20 + i * 34)
                     g.DrawLine(myPen, 50 + (j - 1) * 40, y + 20 + i * 34, 50 + j * 40, y + 20 + (i - 1) * 34)
@@ -295,6 +301,7 @@ Nextcell2:
 
 
         '方位名表示
+        F3.Dispose()
         F3 = New Font(ma.ml.kty(), 9, FontStyle.Regular)
         ' The table top starts at the same y as the cell marks, so the table lines fall on the
         ' mark grid.
@@ -309,9 +316,9 @@ Nextcell2:
                 If maincad.任意軸名ToolStripMenuItem.Checked = True Then
                     ' Mid(..., 2) drops the first character, and Val reads the number after it.
                     ' That number is matched against SinData column 9 among rows whose column 0 is
-                    ' 1. The last matching row wins, and with no match iti1 is not reassigned
-                    ' here.
+                    ' 1. The last matching row wins, and with no match iti1 is left empty.
                     If (Val(Mid(ma.mh.SetugoKekka1(i + 1, 1), 2))) > 0 Then
+                        iti1 = ""
                         For s = 1 To ma.mh.SinCount
                             If ma.mh.SinData(s, 0) = 1 And ma.mh.SinData(s, 9) = Val(Mid(ma.mh.SetugoKekka1(i + 1, 1), 2)) Then
                                 iti1 = ma.mh.SinData(s, 18)
@@ -361,6 +368,7 @@ Nextcell2:
             y += 10
             If maincad.任意軸名ToolStripMenuItem.Checked = True Then
                 If (Val(Mid(ma.mh.SetugoKekka1(1, i + 1), 2))) > 0 Then
+                    iti1 = ""
                     For s = 1 To ma.mh.SinCount
                         If ma.mh.SinData(s, 0) = 2 And ma.mh.SinData(s, 9) = Val(Mid(ma.mh.SetugoKekka1(1, i + 1), 2)) Then
                             iti1 = ma.mh.SinData(s, 18)
@@ -414,12 +422,14 @@ Nextcell2:
                     ' is reset to regular in the other branch and after the loop, so later text is
                     ' not bold.
                     If Strings.Left(iti1, 1) = ma.ml.mao Then
+                        F3.Dispose()
                         F3 = New Font(ma.ml.kty(), 9, FontStyle.Bold)
                         rectF = g.MeasureString(iti1, F3, 1000, sf)
                         wx = 10 + (j + 1) * 40 - Int((rectF.Width + 40) / 2)
                         wy = y - Int(rectF.Height / 2)
                         g.DrawString(iti1, F3, Brushes.Blue, wx, wy)
                     Else
+                        F3.Dispose()
                         F3 = New Font(ma.ml.kty(), 9, FontStyle.Regular)
                         rectF = g.MeasureString(iti1, F3, 1000, sf)
                         wx = 10 + (j + 1) * 40 - Int((rectF.Width + 40) / 2)
@@ -428,6 +438,7 @@ Nextcell2:
                     End If
                 Next
             End If
+            F3.Dispose()
             F3 = New Font(ma.ml.kty(), 9, FontStyle.Regular)
             y += 14
             '連力算定結果の表示 --------------
@@ -519,6 +530,11 @@ Nextcell2:
         For i = 1 To 10
             g.DrawLine(Pens.Black, 10 + i * 40, Height, 10 + i * 40, y)
         Next
+        myPen.Dispose()
+        myBrush.Dispose()
+        F3.Dispose()
+        sf.Dispose()
+        g.Dispose()
 
     End Sub
 End Class
