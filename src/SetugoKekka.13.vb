@@ -39,12 +39,14 @@ Partial Public Class SetugoKekka
         ' offsety serves as the length of every horizontal rule: from x = 10 to 684, which is the
         ' last grid line, 108 + 9 * 64.
         offsety = 674 * 1
-        If PictureBox1.Width < 10 Then Exit Sub
-        If PictureBox1.Height < 10 Then Exit Sub
+        If PictureBox1.Width < 10 Then f1.Dispose() : Exit Sub
+        If PictureBox1.Height < 10 Then f1.Dispose() : Exit Sub
         ' A new bitmap is made on each call, so the table is always drawn onto an empty image
         ' rather than over the previous one.
         b1 = New Bitmap(PictureBox1.Width, PictureBox1.Height)
+        Dim oldImage As Image = PictureBox1.Image
         PictureBox1.Image = b1
+        If oldImage IsNot Nothing Then oldImage.Dispose()
         gg = Graphics.FromImage(PictureBox1.Image)
         gg.TextRenderingHint = System.Drawing.Text.TextRenderingHint.AntiAliasGridFit
 
@@ -56,6 +58,7 @@ Partial Public Class SetugoKekka
             msg = ml.lhr
         End If
 
+        f1.Dispose()
         f1 = New Font(ml.fontmeirio, 14, FontStyle.Bold)
         textArea = gg.MeasureString(msg, f1, 1000, sf)
 
@@ -66,6 +69,7 @@ Partial Public Class SetugoKekka
 
         gg.DrawString(msg, f1, Brushes.Red, ww, hh)
 
+        f1.Dispose()
         f1 = New Font(ml.fontmeirio, 9, FontStyle.Regular)
 
         ' saisho keeps the table's top edge, y = 40, for the vertical rules drawn at the end.
@@ -840,6 +844,8 @@ Partial Public Class SetugoKekka
             hh = chh - Int(textArea.Height / 2)
             gg.DrawString(msg, f1, Brushes.Black, ww, hh)
         End If
+        gg.Dispose()
+        f1.Dispose()
     End Sub
 
 End Class
