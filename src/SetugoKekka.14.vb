@@ -38,9 +38,13 @@ Partial Public Class SetugoKekka
         ' The height is not set here and comes from the form. A box smaller than 10 pixels in
         ' either direction draws nothing and keeps its old image.
         If PictureBox1.Width < 10 Then
+            objFont.Dispose()
+            sf.Dispose()
             Exit Sub
         End If
         If PictureBox1.Height < 10 Then
+            objFont.Dispose()
+            sf.Dispose()
             Exit Sub
         End If
 
@@ -48,7 +52,9 @@ Partial Public Class SetugoKekka
         bm = New Bitmap(PictureBox1.Width, PictureBox1.Height)
         ' The bitmap becomes the image first, and the Graphics is taken from PictureBox1.Image, so
         ' everything below is drawn onto the bitmap being shown.
+        Dim oldImage As Image = PictureBox1.Image
         PictureBox1.Image = bm
+        If oldImage IsNot Nothing Then oldImage.Dispose()
         'ImageがあるPictureBox1からGraphicsオブジェクトの作成
         g = Graphics.FromImage(PictureBox1.Image)
 
@@ -64,6 +70,7 @@ Partial Public Class SetugoKekka
             XTitleStr = ml.lhr
         End If
 
+        objFont.Dispose()
         objFont = New Font(ml.Ό(), 14, FontStyle.Bold)
 
         stringSize = g.MeasureString(XTitleStr, objFont, 1000, sf)
@@ -72,6 +79,7 @@ Partial Public Class SetugoKekka
         drawPointY = 20 - Int(stringSize.Height / 2)
         g.DrawString(XTitleStr, objFont, Brushes.Red, drawPoint, drawPointY)
 
+        objFont.Dispose()
         objFont = New Font(ml.Ό(), 9, FontStyle.Regular)
 
         ' DP keeps this top rule (y = 40) so the column lines can later run from here to the
@@ -279,10 +287,11 @@ Partial Public Class SetugoKekka
                     If mh.YukaBairituKeisan1X(intloop1, 1) = (Val(ListBox1.Items(intloop2).ToString) - 500000) / 10 Then
                         ' With 任意軸名 checked, the name is SinData column 18 of the entry whose
                         ' column 0 is 2 and whose column 9 equals this row's column 0. When
-                        ' several entries match, the last one wins; when none match, XTitleStr
-                        ' keeps its earlier text. A row number of 0 or less gives a blank name.
+                        ' several entries match, the last one wins; when none match, the name is
+                        ' blank. A row number of 0 or less gives a blank name.
                         If My.Forms.maincad.任意軸名ToolStripMenuItem.Checked = True Then
                             If Val(mh.YukaBairituKeisan1X(intloop1, 0)) > 0 Then
+                                XTitleStr = ""
                                 For intloop3 = 1 To mh.SinCount
                                     If mh.SinData(intloop3, 0) = 2 And mh.SinData(intloop3, 9) = Val(mh.YukaBairituKeisan1X(intloop1, 0)) Then
                                         XTitleStr = mh.SinData(intloop3, 18)
@@ -437,6 +446,7 @@ Partial Public Class SetugoKekka
                         ' column 0.
                         If My.Forms.maincad.任意軸名ToolStripMenuItem.Checked = True Then
                             If Val(mh.YukaBairituKeisan1Y(intloop1, 0)) > 0 Then
+                                XTitleStr = ""
                                 For intloop3 = 1 To mh.SinCount
                                     If mh.SinData(intloop3, 0) = 1 And mh.SinData(intloop3, 9) = Val(mh.YukaBairituKeisan1Y(intloop1, 0)) Then
                                         XTitleStr = mh.SinData(intloop3, 18)
@@ -578,6 +588,7 @@ Partial Public Class SetugoKekka
                     If mh.YukaBairituKeisan2X(intloop1, 1) = (Val(ListBox1.Items(intloop2).ToString) - 500000) / 10 Then
                         If My.Forms.maincad.任意軸名ToolStripMenuItem.Checked = True Then
                             If Val(mh.YukaBairituKeisan2X(intloop1, 0)) > 0 Then
+                                XTitleStr = ""
                                 For intloop3 = 1 To mh.SinCount
                                     If mh.SinData(intloop3, 0) = 2 And mh.SinData(intloop3, 9) = Val(mh.YukaBairituKeisan2X(intloop1, 0)) Then
                                         XTitleStr = mh.SinData(intloop3, 18)
@@ -708,6 +719,7 @@ Partial Public Class SetugoKekka
                     If mh.YukaBairituKeisan2Y(intloop1, 1) = (Val(ListBox1.Items(intloop2).ToString) - 500000) / 10 Then
                         If My.Forms.maincad.任意軸名ToolStripMenuItem.Checked = True Then
                             If Val(mh.YukaBairituKeisan2Y(intloop1, 0)) > 0 Then
+                                XTitleStr = ""
                                 For intloop3 = 1 To mh.SinCount
                                     If mh.SinData(intloop3, 0) = 1 And mh.SinData(intloop3, 9) = Val(mh.YukaBairituKeisan2Y(intloop1, 0)) Then
                                         XTitleStr = mh.SinData(intloop3, 18)
@@ -825,6 +837,7 @@ Partial Public Class SetugoKekka
             Next
         End If
         ' Footnotes use 8-point text.
+        objFont.Dispose()
         objFont = New Font(ml.Ό(), 8, FontStyle.Regular)
 
         ' The line height is measured on ml.lyi, with a 5000-pixel width so the text does not
@@ -848,6 +861,7 @@ Partial Public Class SetugoKekka
 
         End If
 
+        objFont.Dispose()
         objFont = New Font(ml.Ό(), 9, FontStyle.Regular)
 
         ' The bracing table starts 35 pixels below the results table, and DP now marks its top
@@ -1197,6 +1211,9 @@ Partial Public Class SetugoKekka
             g.DrawLine(Pens.Black, 556, DP, 556, EP)
             g.DrawLine(Pens.Black, 620, DP, 620, EP)
         End If
+        objFont.Dispose()
+        sf.Dispose()
+        g.Dispose()
     End Sub
 
 
