@@ -40,9 +40,12 @@ Partial Public Class SetugoKekka
         End If
 
         myBitmap = New Bitmap(PictureBox1.Width, PictureBox1.Height)
+        Dim oldImage As System.Drawing.Image = PictureBox1.Image
         PictureBox1.Image = myBitmap   'myBitmapをPictureBox1に設定する
+        If oldImage IsNot Nothing Then oldImage.Dispose()
         myGraph = Drawing.Graphics.FromImage(PictureBox1.Image) 'イメージオブジェクトからグラフィックを作成する
         myGraph.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAliasGridFit
+        myFont.Dispose()
         myFont = New System.Drawing.Font(ma.ml.Ό, 9.0!, System.Drawing.FontStyle.Regular)
         ' myYx keeps the table top so the vertical lines can start there after the rows are drawn.
         myNx = 40
@@ -219,6 +222,7 @@ Partial Public Class SetugoKekka
         myGraph.DrawLine(Pens.Black, 10, myNx, 10 + vLastRange, myNx)
 
         ' The legend uses a different font from the table, so its measured text sizes can differ.
+        myFont.Dispose()
         myFont = New System.Drawing.Font(ma.mh.InsatuFont, 9.0!, System.Drawing.FontStyle.Regular)
         myNx = myNx + 14
         myStr = ma.ml.lqm
@@ -360,6 +364,8 @@ Partial Public Class SetugoKekka
         myGraph.DrawLine(Pens.Black, 80, myVy, 80, myNx)
         myGraph.DrawLine(Pens.Black, 375, myYx, 375, myNx)
         myGraph.DrawLine(Pens.Black, 670, myYx, 670, myNx)
+        myFont.Dispose()
+        myGraph.Dispose()
     End Sub
 
 End Class
