@@ -40,25 +40,28 @@ Partial Public Class SetugoKekka
             PictureBox1.Height = (19 + (ListBox4.Items.Count - (jjk - 1) * 20) * 18 + 10) * 3.8
         End If
         Dim b_m As New Bitmap(PictureBox1.Width, PictureBox1.Height)
+        Dim oldImage As System.Drawing.Image = PictureBox1.Image
         PictureBox1.Image = b_m
+        If oldImage IsNot Nothing Then oldImage.Dispose()
         Dim g_m As Graphics = Graphics.FromImage(PictureBox1.Image)
         ' From here on, every coordinate and pen width is in millimetres, not pixels.
         g_m.PageUnit = GraphicsUnit.Millimeter
 
         If ListBox4.Items.Count = 0 Then '" データがありません"
-            MFont = New System.Drawing.Font(ma.ml.Ό(), 12, FontStyle.Regular)
+            MFont.Dispose() : MFont = New System.Drawing.Font(ma.ml.Ό(), 12, FontStyle.Regular)
             moji = ma.ml.lmf()
             sz = g_m.MeasureString(moji, MFont, 5000, sformat)
             ' sj + 90 is the middle of the 180 mm table.
             x = sj + 90.0 - sz.Width / 2
             y = 10 - sz.Height / 2
             g_m.DrawString(moji, MFont, Brushes.Red, x, y)
+            g_m.Dispose() : MFont.Dispose() : myPen.Dispose() : mySolidBrush.Dispose() : sformat.Dispose()
             Exit Sub
         End If
 
         'ページ数が2頁にまたがるときページ数表示
         If ListBox4.Items.Count > 20 Then
-            MFont = New System.Drawing.Font(ma.ml.Ό(), 12, FontStyle.Bold)
+            MFont.Dispose() : MFont = New System.Drawing.Font(ma.ml.Ό(), 12, FontStyle.Bold)
             ' Adding 0.99 before Fix rounds the page count up. 41 rows give 2.05 + 0.99, so 3
             ' pages; 40 rows give 2.99, so 2.
             moji = jjk & ma.ml.lmg() & Fix((ListBox4.Items.Count / 20) + 0.99)
@@ -68,7 +71,7 @@ Partial Public Class SetugoKekka
             g_m.DrawString(moji, MFont, Brushes.Red, x, y)
         End If
 
-        MFont = New System.Drawing.Font(ma.ml.Ό(), 9, FontStyle.Regular)
+        MFont.Dispose() : MFont = New System.Drawing.Font(ma.ml.Ό(), 9, FontStyle.Regular)
 
         myPen.Width = 0.6
         sm = 10
@@ -406,6 +409,7 @@ Partial Public Class SetugoKekka
         g_m.DrawLine(myPen, sj + 126, ss, sj + 126, sm) 'スタッド1本
         g_m.DrawLine(myPen, sj + 144, stx, sj + 144, sm) 'こぼし
         g_m.DrawLine(myPen, sj + 162, ss, sj + 162, sm) 'スタッド1本
+        g_m.Dispose() : MFont.Dispose() : myPen.Dispose() : mySolidBrush.Dispose() : sformat.Dispose()
     End Sub
 
 #End Region
