@@ -28,10 +28,10 @@ Partial Public Class SetugoKekka
                 mh.SetugoKekkaGamen(0, 2) = Me.Height
                 mh.SetugoKekkaGamen(0, 3) = Me.Left       '現在の座標
                 mh.SetugoKekkaGamen(0, 4) = Me.Top
+                mh.SetugoKekkaGamen(0, 0) = Me.WindowState
             Else
 
-                ' Column 0 holds the FormWindowState as a number, and it is written only on this
-                ' branch.
+                ' Column 0 holds the FormWindowState as a number.
                 mh.SetugoKekkaGamen(0, 0) = Me.WindowState
 
             End If
@@ -44,6 +44,7 @@ Partial Public Class SetugoKekka
                 mh.SetugoKekkaGamen(1, 2) = Me.Height
                 mh.SetugoKekkaGamen(1, 3) = Me.Left       '現在の座標
                 mh.SetugoKekkaGamen(1, 4) = Me.Top
+                mh.SetugoKekkaGamen(1, 0) = Me.WindowState
             Else
 
                 mh.SetugoKekkaGamen(1, 0) = Me.WindowState
