@@ -126,7 +126,7 @@ TuriChk2:
                             End If
                         End If
                     Else
-                        If Val(mh.SetugoKekka1(k, j + 2)) = 0 Or Val(mh.SetugoKekka1(k, j + 2)) < Val(mh.KenkokuSetugo1(ii + 1, 11)) Then
+                        If Val(mh.SetugoKekka1(k, j + 2)) = 0 Or Val(mh.SetugoKekka1(k, j + 2)) < Val(mh.KenkokuSetugo1(ii + 1, 23)) Then
                             ' A nonzero column 23 is stored as is, without rounding, and takes its
                             ' label from column 26.
                             mh.SetugoKekka1(k, j + 2) = mh.KenkokuSetugo1(ii + 1, 23)
