@@ -130,11 +130,10 @@ Partial Public Class SetugoKekka
                                         mh.KenkokuSetugo1(k + 1, 3) = mh.CadData(j, 10)
                                     End If
                                     ' The start side of KenkokuSetugo1 looks up its original beam
-                                    ' only for lengths of 900 to 2000 inclusive. The end side and
-                                    ' the KenkokuSetugo2 branches use 900 and up with no upper
-                                    ' limit. A length of exactly 899 passes the wall check above
-                                    ' and also skips this lookup.
-                                    If mh.SumSyahen >= 900 And mh.SumSyahen <= 2000 Then
+                                    ' for lengths of 900 and up with no upper limit, like the end
+                                    ' side and the KenkokuSetugo2 branches. A length of exactly
+                                    ' 899 passes the wall check above and also skips this lookup.
+                                    If mh.SumSyahen >= 900 Then
 
                                         ' This searches kind 41 lines with the same column 8 and
                                         ' column 9 equal to 1 whose ends match this line's ends in
@@ -212,7 +211,7 @@ SetugoO01:
                                     Else
                                         mh.KenkokuSetugo1(k + 1, 5) = mh.CadData(j, 10)
                                     End If
-                                    ' There is no upper length bound here, unlike the start-side
+                                    ' There is no upper length bound here, as in the start-side
                                     ' lookup of KenkokuSetugo1.
                                     If mh.SumSyahen >= 900 Then
                                         For l = 1 To mh.LineCount
@@ -347,8 +346,8 @@ SetugoO5:
                                 End If
                             ElseIf mh.CadData(j, 8) = 2 Then
                                 ' The KenkokuSetugo2 branches mirror those above and write the
-                                ' same columns. They differ in that the start side looks up its
-                                ' original beam for any length of 900 or more.
+                                ' same columns. Both sides look up their original beam for any
+                                ' length of 900 or more.
                                 If mh.CadData(j, 0) = 4 And mh.CadData(j, 2) >= (mh.SinData(i, 2) - mh.SakuzuGosa) And mh.CadData(j, 2) <= (mh.SinData(i, 2) + mh.SakuzuGosa) And mh.CadData(j, 4) >= (mh.SinData(i, 2) - mh.SakuzuGosa) And mh.CadData(j, 4) <= (mh.SinData(i, 2) + mh.SakuzuGosa) And mh.CadData(j, 1) >= (((Val(ListBox1.Items(k).ToString) - 500000) / 10) - mh.SakuzuGosa) And mh.CadData(j, 1) <= (((Val(ListBox1.Items(k).ToString) - 500000) / 10) + mh.SakuzuGosa) Then
                                     '座標値盤でDKでX軸が違うもの
                                     For m = 1 To mh.SinCount
