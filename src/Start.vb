@@ -14,11 +14,11 @@ Public Class Start
     Private Sub Start_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Spins until about four seconds have passed so the splash stays visible. The UI thread is
         ' blocked meanwhile.
-        Dim t0 As Single = DateAndTime.Timer
+        Dim sw As System.Diagnostics.Stopwatch = System.Diagnostics.Stopwatch.StartNew()
 
         Do
 
-        Loop While (DateAndTime.Timer - t0) <= 4
+        Loop While sw.Elapsed.TotalSeconds <= 4
     End Sub
 
 End Class
