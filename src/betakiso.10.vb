@@ -96,6 +96,7 @@ Partial Public Class betakiso
             End If  '2007.10.10以上Fix追加
             ' With roof type 3 the full h4 counts toward H; other roof types add only half of h4.
             ' Σh below always adds the full h4.
+            bii = True
             If Radio水平屋根形式3.Checked Then '01/09/02 屋根形式追加 
                 fHht = (Val(Text水平建物h0.Text) + Val(Text水平建物h1.Text) _
                    + Val(Text水平建物h2.Text) + Val(Text水平建物h3.Text) + Val(Text水平建物h4.Text))
@@ -171,6 +172,7 @@ Partial Public Class betakiso
                 Exit Sub
 
             End If  '2007.10.10以上Fix追加
+            bii = True
             If Radio水平屋根形式3.Checked Then
                 fHht = (Val(Text水平建物h0.Text) + Val(Text水平建物h1.Text) + Val(Text水平建物h2.Text) + Val(Text水平建物h4.Text))
                 Text水平建物H.Text = Format(Fix(fHht * 1000) / 1000, ma.ml.lmt())
@@ -231,6 +233,7 @@ Partial Public Class betakiso
         Text風圧2F張見付面積.BackColor = Color.White
         Text風圧軒桁見付面積.BackColor = Color.White
         Text風圧2F桁見付面積.BackColor = Color.White
+        bii = False
     End Sub
 
     '風圧係数計算click(-1.594~-2.380) 
