@@ -316,7 +316,6 @@ Partial Public Class betakiso
             Textスラブ断面Wh.Enabled = False               '入力欄表示
             Labelスラブ断面WWS.Enabled = False               '入力欄表示
 
-            Textスラブ断面WL.Text = ""                          '短期応力計算用表示クリア
             Textスラブ断面Wh.Text = ""                          '短期応力計算用表示クリア
             ' This must follow the clear above so an empty string is what gets stored in column 10
             ' of the Bt row of Betaスラブ.
