@@ -243,33 +243,33 @@ Partial Public Class betakiso
                     ' coefficients 21/64 and 11/64 sum to 1/2. With p1+p2 = 12 and span 4, that
                     ' gives 31.5 + 16.5 = 24 = 12*4/2. 11*Sqrt(11)/768 is about 0.0475.
                     momentA = 5 * (p1 + p2) * (span ^ 2) / 64
-                    momentC = 11 * Math.Sqrt(11) * p1 * (span ^ 2) / 768 '中央部に、最大曲げモーメント発生。プラス側。
+                    momentC = 11 * Math.Sqrt(11) * (p1 + p2) * (span ^ 2) / 768 '中央部に、最大曲げモーメント発生。プラス側。
                     shearB = 11 * (p1 + p2) * span / 64
                     shearA = 21 * (p1 + p2) * span / 64
                 ElseIf bjn = 2 Then
                     extraMomentA = p2 * (span ^ 3 - 2 * a2 ^ 2 * span + a2 ^ 3) / (8 * span)
-                    extraShearA = p2 * (5 * span ^ 3 - 4 * a2 * span ^ 2 - 2 * a2 ^ 2 * span + a2 ^ 3) / (8 * span ^ 3)
+                    extraShearA = p2 * (5 * span ^ 3 - 4 * a2 * span ^ 2 - 2 * a2 ^ 2 * span + a2 ^ 3) / (8 * span ^ 2)
                     momentA = 5 * p1 * (span ^ 2) / 64 + extraMomentA
-                    shearB = 11 * p1 * span / 64 + p2 * (3 * span ^ 3 - 4 * a2 * span ^ 2 + 2 * a2 ^ 2 * span - a2 ^ 3) / (8 * span ^ 3)
+                    shearB = 11 * p1 * span / 64 + p2 * (3 * span ^ 3 - 4 * a2 * span ^ 2 + 2 * a2 ^ 2 * span - a2 ^ 3) / (8 * span ^ 2)
                     shearA = 21 * p1 * span / 64 + extraShearA
                     ' posX is the distance at which shear is taken to reach zero under p2. momentC
                     ' below depends on it. When p2 is 0, this division gives Infinity or NaN
                     ' instead of raising an error.
                     posX = shearA / p2 + a2 / 2
-                    momentC = 11 * Math.Sqrt(11) * p1 * (span ^ 2) / 768 + shearA * posX - p2 * (3 * posX ^ 2 - 3 * a2 * posX + 2 * a2) / 6 - momentA
+                    momentC = 11 * Math.Sqrt(11) * p1 * (span ^ 2) / 768 + shearA * posX - p2 * (3 * posX ^ 2 - 3 * a2 * posX + a2 ^ 2) / 6 - momentA
                     '中央部に、最大曲げモーメント発生。プラス側。
                 ElseIf bjn = 3 Then
                     momentA = (p1 + p2) * (span ^ 3 - 2 * a1 ^ 2 * span + a1 ^ 3) / (8 * span)
-                    shearB = (p1 + p2) * (3 * span ^ 3 - 4 * a1 * span ^ 2 + 2 * a1 ^ 2 * span - a1 ^ 3) / (8 * span ^ 3)
-                    shearA = (p1 + p2) * (5 * span ^ 3 - 4 * a1 * span ^ 2 - 2 * a1 ^ 2 * span + a1 ^ 3) / (8 * span ^ 3)
+                    shearB = (p1 + p2) * (3 * span ^ 3 - 4 * a1 * span ^ 2 + 2 * a1 ^ 2 * span - a1 ^ 3) / (8 * span ^ 2)
+                    shearA = (p1 + p2) * (5 * span ^ 3 - 4 * a1 * span ^ 2 - 2 * a1 ^ 2 * span + a1 ^ 3) / (8 * span ^ 2)
                     posX = shearA / (p1 + p2) + a1 / 2
-                    momentC = shearA * posX - (p1 + p2) * (3 * posX ^ 2 - 3 * a1 * posX + 2 * a1) / 6 - momentA
+                    momentC = shearA * posX - (p1 + p2) * (3 * posX ^ 2 - 3 * a1 * posX + a1 ^ 2) / 6 - momentA
                 ElseIf bjn = 4 Then
                     momentA = p1 * (span ^ 3 - 2 * a1 ^ 2 * span + a1 ^ 3) / (8 * span)
-                    shearB = p1 * (3 * span ^ 3 - 4 * a1 * span ^ 2 + 2 * a1 ^ 2 * span - a1 ^ 3) / (8 * span ^ 3)
-                    shearA = p1 * (5 * span ^ 3 - 4 * a1 * span ^ 2 - 2 * a1 ^ 2 * span + a1 ^ 3) / (8 * span ^ 3)
+                    shearB = p1 * (3 * span ^ 3 - 4 * a1 * span ^ 2 + 2 * a1 ^ 2 * span - a1 ^ 3) / (8 * span ^ 2)
+                    shearA = p1 * (5 * span ^ 3 - 4 * a1 * span ^ 2 - 2 * a1 ^ 2 * span + a1 ^ 3) / (8 * span ^ 2)
                     posX = shearA / p1 + a1 / 2
-                    momentC = shearA * posX - p1 * (3 * posX ^ 2 - 3 * a1 * posX + 2 * a1) / 6 - momentA
+                    momentC = shearA * posX - p1 * (3 * posX ^ 2 - 3 * a1 * posX + a1 ^ 2) / 6 - momentA
                 ElseIf bjn = 5 Then
                     momentA = 5 * p1 * (span ^ 2) / 64
                     momentC = 11 * Math.Sqrt(11) * p1 * (span ^ 2) / 768 '中央部に、最大曲げモーメント発生。プラス側。
@@ -279,30 +279,30 @@ Partial Public Class betakiso
             ElseIf bjm = 2 Then
                 If bjn = 1 Then
                     momentB = 5 * (p1 + p2) * (span ^ 2) / 64
-                    momentC = 11 * Math.Sqrt(11) * p1 * (span ^ 2) / 768 '中央部に、最大曲げモーメント発生。プラス側。
+                    momentC = 11 * Math.Sqrt(11) * (p1 + p2) * (span ^ 2) / 768 '中央部に、最大曲げモーメント発生。プラス側。
                     shearA = 11 * (p1 + p2) * span / 64
                     shearB = 21 * (p1 + p2) * span / 64
                 ElseIf bjn = 2 Then
                     extraMomentA = p2 * (span ^ 3 - 2 * a2 ^ 2 * span + a2 ^ 3) / (8 * span)
-                    extraShearA = p2 * (5 * span ^ 3 - 4 * a2 * span ^ 2 - 2 * a2 ^ 2 * span + a2 ^ 3) / (8 * span ^ 3)
+                    extraShearA = p2 * (5 * span ^ 3 - 4 * a2 * span ^ 2 - 2 * a2 ^ 2 * span + a2 ^ 3) / (8 * span ^ 2)
                     momentB = 5 * p1 * (span ^ 2) / 64 + extraMomentA
-                    shearA = 11 * p1 * span / 64 + p2 * (3 * span ^ 3 - 4 * a2 * span ^ 2 + 2 * a2 ^ 2 * span - a2 ^ 3) / (8 * span ^ 3)
+                    shearA = 11 * p1 * span / 64 + p2 * (3 * span ^ 3 - 4 * a2 * span ^ 2 + 2 * a2 ^ 2 * span - a2 ^ 3) / (8 * span ^ 2)
                     shearB = 21 * p1 * span / 64 + extraShearA
                     posX = shearB / p2 + a2 / 2
-                    momentC = 11 * Math.Sqrt(11) * p1 * (span ^ 2) / 768 + shearB * posX - p2 * (3 * posX ^ 2 - 3 * a2 * posX + 2 * a2) / 6 - momentB
+                    momentC = 11 * Math.Sqrt(11) * p1 * (span ^ 2) / 768 + shearB * posX - p2 * (3 * posX ^ 2 - 3 * a2 * posX + a2 ^ 2) / 6 - momentB
                     '中央部に、最大曲げモーメント発生。プラス側。
                 ElseIf bjn = 3 Then
                     momentB = (p1 + p2) * (span ^ 3 - 2 * a1 ^ 2 * span + a1 ^ 3) / (8 * span)
-                    shearA = (p1 + p2) * (3 * span ^ 3 - 4 * a1 * span ^ 2 + 2 * a1 ^ 2 * span - a1 ^ 3) / (8 * span ^ 3)
-                    shearB = (p1 + p2) * (5 * span ^ 3 - 4 * a1 * span ^ 2 - 2 * a1 ^ 2 * span + a1 ^ 3) / (8 * span ^ 3)
+                    shearA = (p1 + p2) * (3 * span ^ 3 - 4 * a1 * span ^ 2 + 2 * a1 ^ 2 * span - a1 ^ 3) / (8 * span ^ 2)
+                    shearB = (p1 + p2) * (5 * span ^ 3 - 4 * a1 * span ^ 2 - 2 * a1 ^ 2 * span + a1 ^ 3) / (8 * span ^ 2)
                     posX = shearB / (p1 + p2) + a1 / 2
-                    momentC = shearB * posX - (p1 + p2) * (3 * posX ^ 2 - 3 * a1 * posX + 2 * a1) / 6 - momentB
+                    momentC = shearB * posX - (p1 + p2) * (3 * posX ^ 2 - 3 * a1 * posX + a1 ^ 2) / 6 - momentB
                 ElseIf bjn = 4 Then
                     momentB = p1 * (span ^ 3 - 2 * a1 ^ 2 * span + a1 ^ 3) / (8 * span)
-                    shearA = p1 * (3 * span ^ 3 - 4 * a1 * span ^ 2 + 2 * a1 ^ 2 * span - a1 ^ 3) / (8 * span ^ 3)
-                    shearB = p1 * (5 * span ^ 3 - 4 * a1 * span ^ 2 - 2 * a1 ^ 2 * span + a1 ^ 3) / (8 * span ^ 3)
+                    shearA = p1 * (3 * span ^ 3 - 4 * a1 * span ^ 2 + 2 * a1 ^ 2 * span - a1 ^ 3) / (8 * span ^ 2)
+                    shearB = p1 * (5 * span ^ 3 - 4 * a1 * span ^ 2 - 2 * a1 ^ 2 * span + a1 ^ 3) / (8 * span ^ 2)
                     posX = shearB / p1 + a1 / 2
-                    momentC = shearB * posX - p1 * (3 * posX ^ 2 - 3 * a1 * posX + 2 * a1) / 6 - momentB
+                    momentC = shearB * posX - p1 * (3 * posX ^ 2 - 3 * a1 * posX + a1 ^ 2) / 6 - momentB
                 ElseIf bjn = 5 Then
                     momentB = 5 * p1 * (span ^ 2) / 64
                     momentC = 11 * Math.Sqrt(11) * p1 * (span ^ 2) / 768 '中央部に、最大曲げモーメント発生。プラス側。
@@ -373,7 +373,7 @@ Partial Public Class betakiso
             End If
         Next
         ' The sums read back the rounded, formatted text rather than the unrounded Single values.
-        If Radio基礎梁短期計算2.Checked = True Then
+        If Check基礎梁短期計算.Checked = True And Radio基礎梁短期計算2.Checked = True Then
             Label基礎梁MSa.Text = Format((Val(Label基礎梁MLa.Text) + Val(Text基礎梁Mha.Text)), ma.ml.kfa)
             Label基礎梁MSc.Text = Format((Val(Label基礎梁MLc.Text) + Val(Text基礎梁Mhc.Text)), ma.ml.kfa)
             Label基礎梁MSb.Text = Format((Val(Label基礎梁MLb.Text) + Val(Text基礎梁Mhb.Text)), ma.ml.kfa)
