@@ -293,7 +293,7 @@ a3:
         ElseIf (TabControl1.SelectedTab.Text = ml.Σж()) Then
             bje = 3
             If (mh.KeisanHoho = 11) And (mh.建物重量選択Chk = True) Then
-                For i = 0 To 19
+                For i = 0 To 9
                     If (Val(mh.Beta基礎梁(i, 4)) > 0) And (Val(mh.Beta基礎梁(i, 7)) > 0) Then
                         ' The footing beam load in column 7 is accepted if it matches either 無
                         ' field.
@@ -308,7 +308,7 @@ a3:
                     End If
                 Next
             ElseIf (mh.KeisanHoho = 11) And (mh.建物重量選択Chk = False) Then
-                For i = 0 To 19
+                For i = 0 To 9
                     If (Val(mh.Beta基礎梁(i, 4)) > 0) And (Val(mh.Beta基礎梁(i, 7)) > 0) Then
                         If (Val(maincad.Text簡地耐力上屋平家無.Text) > 0) And (Val(mh.Beta基礎梁(i, 7)) = Val(maincad.Text簡地耐力上屋平家無.Text)) Then
                         ElseIf (Val(maincad.Text簡地耐力上屋その他無.Text) > 0) And (Val(mh.Beta基礎梁(i, 7)) = Val(maincad.Text簡地耐力上屋その他無.Text)) Then
@@ -321,7 +321,7 @@ a3:
             End If
 a1:
             For i = 0 To 9
-                If (mh.Beta基礎梁(bjl, 12) = ml.mxc()) And (Val(mh.Beta水平荷重(63)) > 0) And (Val(mh.Beta基礎梁(i, 14)) > 0) Then
+                If (mh.Beta基礎梁(i, 12) = ml.mxc()) And (Val(mh.Beta水平荷重(63)) > 0) And (Val(mh.Beta基礎梁(i, 14)) > 0) Then
                     If Val(mh.Beta水平荷重(63)) <> Val(mh.Beta基礎梁(i, 14)) Then
                         MessageBox.Show(i + 1 & ml.Τґ(), ml.ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                         Text基礎梁短期計算Wh.Text = ""
