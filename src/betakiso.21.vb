@@ -125,11 +125,11 @@ Partial Public Class betakiso
                         Exit Sub
                     End If
 
-                    If (CType(bje, Integer) = 2) Or (CType(bje, Integer) = 3) Then
+                    If (CType(bje, Integer) = 2) Or (CType(bje, Integer) = 3) Or (CType(bje, Integer) = 5) Then
 
-                        ' The list needs at least 10 entries here, or 6 in the other branch, or
-                        ' Items.Item throws.
-                        For idx = 0 To 9
+                        ' Every entry of the list is checked; it holds fewer entries than the
+                        ' array has rows.
+                        For idx = 0 To List並替.Items.Count - 1
                             ' Val reads only leading digits and gives 0 when there are none. That
                             ' never equals idx + 1, so such an entry counts as a change.
                             num = Val(Microsoft.VisualBasic.Trim(Microsoft.VisualBasic.Left(List並替.Items.Item(CType(idx, Integer)).ToString, 2)))
@@ -140,7 +140,7 @@ Partial Public Class betakiso
                             End If
                         Next
                     Else
-                        For idx = 0 To 5
+                        For idx = 0 To List並替.Items.Count - 1
                             num = Val(Microsoft.VisualBasic.Left(List並替.Items.Item(CType(idx, Integer)).ToString, 1))
                             If idx <> num - 1 Then
                                 GoTo zz
@@ -163,10 +163,11 @@ zz:
                         bim = True
                         If CType(bje, Integer) = 1 Then
 
-                            ' Every row is saved to the buffer and the shared array is blanked
-                            ' first. This way rows can be refilled from any former row without a
-                            ' source being overwritten partway through.
-                            For idx = 0 To 5                                 'Beta接地圧
+                            ' Every listed row is saved to the buffer and blanked in the shared
+                            ' array first. This way rows can be refilled from any former listed row
+                            ' without a source being overwritten partway through. Rows past the
+                            ' list are left as they are.
+                            For idx = 0 To List並替.Items.Count - 1                                 'Beta接地圧
 
                                 For copyCol1 = 0 To 29
 
@@ -178,11 +179,11 @@ zz:
 
                             Next idx
 
-                            For idx = 0 To 1
+                            For idx = 0 To List並替.Items.Count - 1
 
                                 ' Row idx receives the former row whose number heads list entry
-                                ' idx. For example, an entry reading "3..." at position 0 moves
-                                ' former row 2 into row 0.
+                                ' idx. For example, an entry reading "2..." at position 0 moves
+                                ' former row 1 into row 0.
                                 srcIdx = Val(Microsoft.VisualBasic.Left(List並替.Items.Item(CType(idx, Integer)).ToString, 1))
 
                                 For moveCol1 = 0 To 29
@@ -205,7 +206,7 @@ zz:
                             Radio接地圧6.Checked = True
                             Radio接地圧1.Checked = True
                         ElseIf CType(bje, Integer) = 2 Then
-                            For idx = 0 To 9                          'Betaスラブ
+                            For idx = 0 To List並替.Items.Count - 1                          'Betaスラブ
 
                                 For copyCol2 = 0 To 69
 
@@ -217,7 +218,7 @@ zz:
 
                             Next idx
 
-                            For idx = 0 To 2
+                            For idx = 0 To List並替.Items.Count - 1
 
                                 srcIdx = Val(Microsoft.VisualBasic.Trim(Microsoft.VisualBasic.Left(List並替.Items.Item(CType(idx, Integer)).ToString, 2)))
 
@@ -244,7 +245,7 @@ zz:
                             Radioスラブ断面10.Checked = True
                             Radioスラブ断面1.Checked = True
                         ElseIf CType(bje, Integer) = 3 Then
-                            For idx = 0 To 9                          'Beta基礎梁
+                            For idx = 0 To List並替.Items.Count - 1                          'Beta基礎梁
 
                                 For copyCol3 = 0 To 89
 
@@ -256,7 +257,7 @@ zz:
 
                             Next idx
 
-                            For idx = 0 To 2
+                            For idx = 0 To List並替.Items.Count - 1
 
                                 srcIdx = Val(Microsoft.VisualBasic.Trim(Microsoft.VisualBasic.Left(List並替.Items.Item(CType(idx, Integer)).ToString, 2)))
 
@@ -286,7 +287,7 @@ zz:
 
                         ElseIf CType(bje, Integer) = 5 Then
 
-                            For idx = 0 To 9                             'Beta人通口
+                            For idx = 0 To List並替.Items.Count - 1                             'Beta人通口
                                 For copyCol5 = 0 To 69
                                     bid(CType(idx, Integer), CType(copyCol5, Integer)) = ""
                                     bid(CType(idx, Integer), CType(copyCol5, Integer)) = ma.mh.Beta人通口(CType(idx, Integer), CType(copyCol5, Integer))
@@ -295,7 +296,7 @@ zz:
 
                             Next idx
 
-                            For idx = 0 To 2
+                            For idx = 0 To List並替.Items.Count - 1
 
                                 srcIdx = Val(Microsoft.VisualBasic.Trim(Microsoft.VisualBasic.Left(List並替.Items.Item(CType(idx, Integer)).ToString, 2)))
                                 For moveCol5 = 0 To 69
@@ -634,6 +635,7 @@ zz:
         'データ並替はダブルクリックで開始。移設はダブルクリック２度のシーケンス
 
         If bhw Then Exit Sub
+        If bjo = True And bjp = False And List並替.SelectedIndex = -1 Then Exit Sub
 
         ' The move buttons stay off once a double-click sequence starts, so they cannot act on a
         ' list with an entry held out.
@@ -648,8 +650,12 @@ zz:
             bjp = True
         ElseIf bjo = True And bjp = True Then                    'データ並替２回目のダブルクリック
             ' The held entry goes in at the position of the entry clicked second, which pushes
-            ' that entry down.
-            List並替.Items.Insert(List並替.SelectedIndex, My.Computer.Clipboard.GetText)
+            ' that entry down, or at the end when no entry is selected.
+            If List並替.SelectedIndex = -1 Then
+                List並替.Items.Add(My.Computer.Clipboard.GetText)
+            Else
+                List並替.Items.Insert(List並替.SelectedIndex, My.Computer.Clipboard.GetText)
+            End If
             ' Unchecking runs Check並替_CheckedChanged. That ends reorder mode, clears bjo and bjp,
             ' and disables the move and register buttons.
             Check並替.Checked = False
