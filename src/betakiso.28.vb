@@ -102,6 +102,7 @@ Partial Public Class betakiso
         End If
 
 
+        フォント.Dispose()
         フォント = New Font(ml.Ό(), 8, FontStyle.Regular)
         印刷テキスト = ml.nsp() & mh.VERSION & ml.mfo()
         印刷x = ww
@@ -111,6 +112,7 @@ Partial Public Class betakiso
         印刷x = ww
         印刷y = ddd - 7
         グラフィック.DrawString(印刷テキスト, フォント, Brushes.Black, 印刷x, 印刷y)
+        フォント.Dispose()
         フォント = New Font(ml.Ό(), 72, FontStyle.Bold)
 
         透かし文字 = ml.nsq()
@@ -144,6 +146,7 @@ Partial Public Class betakiso
         ' The page number is centred on ww + 90, the middle of the 180 mm table, with its bottom
         ' edge at ddd + 275.
         If mh.ベタ基礎印刷頁有 = True Then
+            フォント.Dispose()
             フォント = New Font(mh.InsatuFont, 10.5, FontStyle.Regular)
             印刷テキスト = ml.nsy() & ベタ基礎頁 & ml.nsz()
             ' Positioning used throughout: subtracting half the measured width centres text on x,
@@ -155,6 +158,7 @@ Partial Public Class betakiso
             グラフィック.DrawString(印刷テキスト, フォント, Brushes.Black, 印刷x, 印刷y)
         End If
 
+        フォント.Dispose()
         フォント = New Font(ml.Ό(), 12, FontStyle.Bold)
         印刷テキスト = ml.Σж()
         ' The title is centred over the table at ww + 90, with its top at ddd.
@@ -164,6 +168,7 @@ Partial Public Class betakiso
         グラフィック.DrawString(印刷テキスト, フォント, Brushes.Black, 印刷x, 印刷y)
 
 
+        フォント.Dispose()
         フォント = New Font(ml.Ό(), 9, FontStyle.Regular)
         ' The table starts 8 mm below the top of the title.
         ly = ddd + 8
@@ -218,6 +223,7 @@ Partial Public Class betakiso
         ' another 2.5 mm to the next divider.
         ly = ly + 2.5
 
+        フォント.Dispose()
         フォント = New Font(ml.ntc(), 9, FontStyle.Regular)
         印刷テキスト = ml.Σз()
 
@@ -233,6 +239,7 @@ Partial Public Class betakiso
         印刷x = ww + 41
         印刷y = ly - ssf.Height / 2
         グラフィック.DrawString(印刷テキスト, フォント, Brushes.Black, 印刷x, 印刷y)
+        フォント.Dispose()
         フォント = New Font(ml.ntc(), 8, FontStyle.Regular)
         印刷テキスト = ml.Σи() & Trim(daihyo(safedaihyo, 32)) & ml.Σй()
 
@@ -243,6 +250,7 @@ Partial Public Class betakiso
         印刷y = ly - ssf.Height / 2
         グラフィック.DrawString(印刷テキスト, フォント, Brushes.Black, 印刷x, 印刷y)
 
+        フォント.Dispose()
         フォント = New Font(ml.ntc(), 9, FontStyle.Regular)
         ' The right header is drawn only when the second row holds an entry.
         If k475Kariage1 = True Then
@@ -253,6 +261,7 @@ Partial Public Class betakiso
             印刷y = ly - ssf.Height / 2
             グラフィック.DrawString(印刷テキスト, フォント, Brushes.Black, 印刷x, 印刷y)
 
+            フォント.Dispose()
             フォント = New Font(ml.ntc(), 8, FontStyle.Regular)
             印刷テキスト = ml.Σи() & Trim(daihyo(safedaihyo + 1, 32)) & ml.Σй()
             ssf = グラフィック.MeasureString(印刷テキスト, フォント, 1000, sf)
@@ -260,6 +269,7 @@ Partial Public Class betakiso
             印刷y = ly - ssf.Height / 2
             グラフィック.DrawString(印刷テキスト, フォント, Brushes.Black, 印刷x, 印刷y)
 
+            フォント.Dispose()
             フォント = New Font(ml.ntc(), 9, FontStyle.Regular)
 
         End If
@@ -273,6 +283,7 @@ Partial Public Class betakiso
         グラフィック.DrawLine(ペン, ww, ly, ww + 180, ly)
 
 
+        フォント.Dispose()
         フォント = New Font(ml.ntc(), 9, FontStyle.Regular)
 
         印刷テキスト = ml.Σк()
@@ -305,6 +316,7 @@ Partial Public Class betakiso
         印刷y = ly + 2.5 - ssf.Height / 2
         グラフィック.DrawString(印刷テキスト, フォント, Brushes.Black, 印刷x, 印刷y)
 
+        フォント.Dispose()
         フォント = New Font(ml.Ό(), 9, FontStyle.Regular)
         ' Left edge of the left entry's figure area. The figure blocks position everything
         ' relative to lxs and lys only.
@@ -357,6 +369,7 @@ label_断面判定1:
 ' figure, or straight after the slab figure when k475Nisan1 is not set. It is also reached by
 ' falling through when column 4 matches none of the section kinds.
 label_明細1:
+        フォント.Dispose()
         フォント = New Font(ml.ntc(), 9, FontStyle.Regular)
         ' Slab layout. The section ends at lys + 70, so the lowest line here, at lys + 67.5, sits
         ' 2.5 mm above it.
@@ -696,6 +709,7 @@ label_明細1:
         ' With no second entry, the right column stays blank and drawing continues at the
         ' specification rows.
         If k475Kariage1 = False Then GoTo label_基礎仕様
+        フォント.Dispose()
         フォント = New Font(ml.ntc(), 9, FontStyle.Regular)
         ' Same title choice as for the left entry, read from row safedaihyo + 1.
         If daihyo(safedaihyo + 1, 4) = ml.kfb Then
@@ -715,6 +729,7 @@ label_明細1:
         印刷y = ly + 2.5 - ssf.Height / 2
         グラフィック.DrawString(印刷テキスト, フォント, Brushes.Black, 印刷x, 印刷y)
 
+        フォント.Dispose()
         フォント = New Font(ml.Ό(), 9, FontStyle.Regular)
         ' Same flow as the left entry, but lxs moves 72 mm right and xCnt = 1, so every figure
         ' block returns to the right-hand labels.
@@ -758,6 +773,7 @@ label_断面判定2:
 ' the left ww offsets plus 72.
 label_明細2:
 
+        フォント.Dispose()
         フォント = New Font(ml.ntc(), 9, FontStyle.Regular)
 
         If yCnt = 0 Then
@@ -993,19 +1009,19 @@ label_明細2:
 
             印刷テキスト = ml.Σь() & Format(Val(daihyo(safedaihyo + 1, 5)), ml.lmt) & ml.olc
             ssf = グラフィック.MeasureString(印刷テキスト, フォント, 1000, sf)
-            印刷x = ww + 149
+            印刷x = ww + 147
             印刷y = ly + 61 - ssf.Height / 2
             グラフィック.DrawString(印刷テキスト, フォント, Brushes.Black, 印刷x, 印刷y)
 
             印刷テキスト = ml.Σэ() & Format(Val(daihyo(safedaihyo + 1, 9)), ml.lmt) & ml.olc
             ssf = グラフィック.MeasureString(印刷テキスト, フォント, 1000, sf)
-            印刷x = ww + 149
+            印刷x = ww + 147
             印刷y = ly + 64.5 - ssf.Height / 2
             グラフィック.DrawString(印刷テキスト, フォント, Brushes.Black, 印刷x, 印刷y)
 
             印刷テキスト = ml.Σю() & Format(Val(daihyo(safedaihyo + 1, 10)), ml.lmt) & ml.olc
             ssf = グラフィック.MeasureString(印刷テキスト, フォント, 1000, sf)
-            印刷x = ww + 149
+            印刷x = ww + 147
             印刷y = ly + 68 - ssf.Height / 2
             グラフィック.DrawString(印刷テキスト, フォント, Brushes.Black, 印刷x, 印刷y)
 
@@ -1031,13 +1047,13 @@ label_明細2:
 
             印刷テキスト = ml.Σь() & Format(Val(daihyo(safedaihyo + 1, 5)), ml.lmt) & ml.olc
             ssf = グラフィック.MeasureString(印刷テキスト, フォント, 1000, sf)
-            印刷x = ww + 149
+            印刷x = ww + 147
             印刷y = ly + 61 - ssf.Height / 2
             グラフィック.DrawString(印刷テキスト, フォント, Brushes.Black, 印刷x, 印刷y)
 
             印刷テキスト = ml.Σэ() & Format(Val(daihyo(safedaihyo + 1, 9)), ml.lmt) & ml.olc
             ssf = グラフィック.MeasureString(印刷テキスト, フォント, 1000, sf)
-            印刷x = ww + 149
+            印刷x = ww + 147
             印刷y = ly + 64.5 - ssf.Height / 2
             グラフィック.DrawString(印刷テキスト, フォント, Brushes.Black, 印刷x, 印刷y)
 
@@ -1092,6 +1108,7 @@ label_基礎仕様:
         グラフィック.DrawLine(ペン, ww, ly, ww + 180, ly)
 
         ly = ly + 2.5
+        フォント.Dispose()
         フォント = New Font(ml.ntc(), 9, FontStyle.Regular)
 
         印刷テキスト = ml.ΣБ()
@@ -2193,6 +2210,7 @@ label_基礎仕様:
         ly = ly + 2.5
 
 
+        フォント.Dispose()
         フォント = New Font(ml.ntc(), 7, FontStyle.Regular)
         印刷テキスト = ml.ΣҰ()
         ' This text starts 2.5 mm below the table on the right half, level with the first note
@@ -2326,11 +2344,14 @@ label_基礎仕様:
         End If
 
         '次のページ
+        フォント.Dispose()
         フォント = New Font(ml.ntc(), 9, FontStyle.Regular)
         ' Once the pair at rows 8 and 9 has been drawn, this returns without looking at row 10 and
         ' sets betaprint back to 1. None of the three ending exits resets safedaihyo.
         If safedaihyo = 8 Then
             betaprint = 1
+            フォント.Dispose()
+            ペン.Dispose()
             グラフィック.Dispose()
             Exit Sub
         End If
@@ -2340,11 +2361,15 @@ label_基礎仕様:
         If daihyo(safedaihyo + 2, 0) <> "" Then
             safedaihyo = safedaihyo + 2
             betaprint = betaprint + 1
+            フォント.Dispose()
+            ペン.Dispose()
             グラフィック.Dispose()
             Exit Sub
         End If
         ' No further pair: betaprint goes back to 1 and the Graphics is released.
         betaprint = 1
+        フォント.Dispose()
+        ペン.Dispose()
         グラフィック.Dispose()
         Exit Sub
 
