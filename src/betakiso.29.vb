@@ -92,6 +92,7 @@ Partial Public Class betakiso
         '　見出しを構成する文字列の描画
         '-------------------------------------------------------------------------------------
 
+        drawFont.Dispose()
         drawFont = New Font(ma.ml.Ό(), 8.0!, FontStyle.Regular)
         drawText = ma.ml.nsp() + ma.mh.VERSION + ma.ml.mfo()
         textX = baseX
@@ -106,6 +107,7 @@ Partial Public Class betakiso
         g.DrawString(drawText, drawFont, Brushes.Black, textX, textY)
 
         '透かしの表示
+        drawFont.Dispose()
         drawFont = New Font(ma.ml.Ό(), 72.0!, FontStyle.Bold)
         bio = ma.ml.nsq()
         ' The 5000 mm layout width keeps the 72 pt text on one line. The measured size is only
@@ -138,6 +140,7 @@ Partial Public Class betakiso
         bjc += 1
         ma.mh.ベタ基礎印刷頁 = bjc
         If ma.mh.ベタ基礎印刷頁有 Then
+            drawFont.Dispose()
             drawFont = New Font(ma.mh.InsatuFont, 10.5!, FontStyle.Regular)
             drawText = ma.ml.nsy() & bjc & ma.ml.nsz()
             textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
@@ -151,6 +154,7 @@ Partial Public Class betakiso
         '-------------------------------------------------------------------------------------
         '　見出しの表示
         '-------------------------------------------------------------------------------------
+        drawFont.Dispose()
         drawFont = New Font(ma.ml.Ό(), 12.0!, FontStyle.Bold)
         drawText = ma.ml.Σζ()
         textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
@@ -161,6 +165,7 @@ Partial Public Class betakiso
         '-------------------------------------------------------------------------------------
         '　枠の描画
         '-------------------------------------------------------------------------------------
+        drawFont.Dispose()
         drawFont = New Font(ma.ml.Ό(), 9.0!, FontStyle.Regular)
         ' The first frame's top rule sits 8 mm below the title's top edge.
         posY = baseY + 8
@@ -179,6 +184,7 @@ Partial Public Class betakiso
             posY += 2.5#
 
             '１行目
+            drawFont.Dispose()
             drawFont = New Font(ma.ml.ntc(), 9.0!, FontStyle.Regular)
             drawText = ma.ml.Ση()
             textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
@@ -1341,6 +1347,9 @@ Partial Public Class betakiso
         textX = baseX + 3
         textY = posY - (textSize.Height / 2)
         g.DrawString(drawText, drawFont, Brushes.Black, textX, textY)
+        drawFont.Dispose()
+        drawPen.Dispose()
+        strFormat.Dispose()
 
         '-------------------------------------------------------------------------------------
         '　ループチェック（改頁が発生した場合）
