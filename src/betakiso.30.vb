@@ -133,6 +133,7 @@ Partial Public Class betakiso
                 MessageBox.Show(ma.ml.obi(), ma.ml.ª(), MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             End If
+            PrintDocument1.DefaultPageSettings.PaperSize = 用紙選択List.SelectedItem
             bir = 0
             bis = 0
             ' PrintableArea is in hundredths of an inch, so multiplying by 0.254 gives
@@ -158,6 +159,7 @@ Partial Public Class betakiso
                 MessageBox.Show(ma.ml.obi(), ma.ml.ª(), MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             End If
+            PrintDocument1.DefaultPageSettings.PaperSize = 用紙選択List.SelectedItem
             bir = 0
             bis = 0
             bir = Round(PrintDocument1.DefaultPageSettings.PrintableArea.X * 0.254, 0)
@@ -171,7 +173,7 @@ Partial Public Class betakiso
         ma.mh.ベタ基礎印刷PrOffsetY = bis
         PrintDocument1.PrinterSettings.Copies = bit
         ' This paper size comes from the entry the name search selected in 用紙選択List. The margins
-        ' above were read before this assignment.
+        ' above were read after the same size was set.
         PrintDocument1.DefaultPageSettings.PaperSize = 用紙選択List.SelectedItem
         PrintDocument1.DefaultPageSettings.Landscape = False
         If PrintDocument1.PrinterSettings.CanDuplex = True Then PrintDocument1.PrinterSettings.Duplex = Printing.Duplex.Default
@@ -191,6 +193,8 @@ Partial Public Class betakiso
             PrintPreviewDialog1.UseAntiAlias = True '文字を滑らかにする
             PrintPreviewDialog1.ShowInTaskbar = True
             PrintPreviewDialog1.ShowDialog() 'ダイアログボックスとして表示する
+        Else
+            PrintDocument1.Print()
         End If
         Return
 
