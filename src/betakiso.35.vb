@@ -98,12 +98,16 @@ Partial Class betakiso
         短期 = (Val(Text人通口基礎梁上d2.Text) / Val(Text人通口配筋距離2.Text)) * Val(Label人通口基礎梁下鉄筋断面.Text)
         Label人通口配筋必要断面積2.Text = Fix(短期 + 0.9)
         ' An equal value passes. Both sides are parsed back from label text.
-        If Val(Label人通口配筋断面積1.Text) >= Val(Label人通口配筋必要断面積1.Text) Then
+        If Val(Label人通口基礎梁上鉄筋断面.Text) = 0 Then
+            Label人通口配筋断面積検討1.Text = ""
+        ElseIf Val(Label人通口配筋断面積1.Text) >= Val(Label人通口配筋必要断面積1.Text) Then
             Label人通口配筋断面積検討1.Text = ma.ml.lva()
         Else
             Label人通口配筋断面積検討1.Text = ma.ml.mac()
         End If
-        If Val(Label人通口配筋断面積2.Text) >= Val(Label人通口配筋必要断面積2.Text) Then
+        If Val(Label人通口基礎梁下鉄筋断面.Text) = 0 Then
+            Label人通口配筋断面積検討2.Text = ""
+        ElseIf Val(Label人通口配筋断面積2.Text) >= Val(Label人通口配筋必要断面積2.Text) Then
             Label人通口配筋断面積検討2.Text = ma.ml.lva()
         Else
             Label人通口配筋断面積検討2.Text = ma.ml.mac()
@@ -275,9 +279,11 @@ Partial Class betakiso
         Label人通口配筋定着長検討2.Text = ""
     End Sub
     ''' <summary>
-    ''' Blanking the distances makes the next calculation derive them from the new height.
+    ''' Blanking the distances and the derived above-ground height makes the next calculation
+    ''' derive them from the new height.
     ''' </summary>
     Private Sub Text人通口開口部高_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text人通口開口部高.TextChanged
+        Text人通口基礎梁地上高2.Text = ""
         Text人通口配筋距離1.Text = ""
         Text人通口配筋距離2.Text = ""
     End Sub
@@ -296,7 +302,7 @@ Partial Class betakiso
             MessageBox.Show(ma.ml.Σµ(), ma.ml.ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
         ElseIf Val(Textスラブ断面短辺長.Text) < 10 Or Val(Textスラブ断面長辺長.Text) < 10 Then
             MessageBox.Show(ma.ml.ssp(), ma.ml.ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
-        ElseIf Textスラブ断面厚.Text = "" Then
+        ElseIf Val(Textスラブ断面厚.Text) = 0 Then
             MessageBox.Show(ma.ml.ssq(), ma.ml.ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
         Else
             ' The ratio is rounded up the same way as the bar areas. For example, 3000 / 150 = 20
