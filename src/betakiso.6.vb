@@ -66,8 +66,9 @@ Partial Public Class betakiso
         Text係数Mx1.Visible = True
         Text係数My1.Visible = True
         Label168.Text = ma.ml.ΥЃ()
-        ' Reset to the short-span layout; only a No answer below changes it.
-        ma6m = True
+        ' Reset to the short-span layout when the prompt can be asked; only a No answer below
+        ' changes it.
+        If Not ma6a Then ma6m = True
         Labelスラブ断面短Wx.Visible = True
         ' Re-enabled only for conditions 2, 3, 5 and 6, the ones that offer a method choice.
         Buttonスラブ公式図表切替.Enabled = False
