@@ -65,6 +65,7 @@ Partial Public Class insatu
             End If
         End If
         ac = 8
+        ab.Dispose()
         ab = New System.Drawing.Font(mh.InsatuFont, ac, System.Drawing.FontStyle.Regular)
 
         PX = mh.PLeft
@@ -119,6 +120,7 @@ Partial Public Class insatu
             End If
         End If
 
+        ab.Dispose()
         If bto = 1.4 Then
             ac = 72
             ab = New System.Drawing.Font(ml.Ό, ac, System.Drawing.FontStyle.Bold)
@@ -178,6 +180,7 @@ Partial Public Class insatu
         aa.DrawString(btw, ab, Brushes.Gray, PX, PY)
 
         ac = 10.5
+        ab.Dispose()
         ab = New System.Drawing.Font(mh.InsatuFont, ac, System.Drawing.FontStyle.Regular)
         If Checkページ印刷.Checked = True Then
             ' These branches can only move btg forward, to the first page number held in bth(1) or
@@ -231,5 +234,8 @@ Partial Public Class insatu
                 aa.DrawString(btv, ab, Brushes.Black, PX, PY)
             End If
         End If
+        ab.Dispose()
+        ae.Dispose()
+        ad.Dispose()
     End Sub
 End Class
