@@ -62,6 +62,7 @@ Partial Public Class insatu
             End If
 
         End If
+        targetFont.Dispose()
         FontSize = 8
         targetFont = New Font(ma.mh.InsatuFont, FontSize, System.Drawing.FontStyle.Regular)
         PointXF = ma.mh.PLeft
@@ -136,6 +137,7 @@ Partial Public Class insatu
             PointXF = 205 - sizef.Width / 2
             PointYF = ma.mh.PTop + 240 - sizef.Height / 2
             g.DrawString(watermarkText, targetFontm, Brushes.Gray, PointXF, PointYF)
+            targetFontm.Dispose()
         Else
             FontSize1 = 72
             Dim targetFontm As Font = New Font(ma.ml.Ό(), FontSize1, System.Drawing.FontStyle.Bold)
@@ -157,8 +159,10 @@ Partial Public Class insatu
             PointXF = 105 - sizef.Width / 2
             PointYF = ma.mh.PTop + 240 - sizef.Height / 2
             g.DrawString(watermarkText, targetFontm, Brushes.Gray, PointXF, PointYF)
+            targetFontm.Dispose()
         End If
 
+        targetFont.Dispose()
         FontSize = 10.5
         targetFont = New Font(ma.mh.InsatuFont, FontSize, System.Drawing.FontStyle.Regular)
         If Checkページ印刷.Checked Then
@@ -207,6 +211,9 @@ Partial Public Class insatu
                 g.DrawString(printText, targetFont, Brushes.Black, PointXF, PointYF)
             End If
         End If
+        targetFont.Dispose()
+        PP1.Dispose()
+        myBrush2.Dispose()
     End Sub
     ''' <summary>
     ''' Sets one flag per wall group and column 9 value found in the drawing data. btf
