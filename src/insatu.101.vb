@@ -30,6 +30,7 @@ Partial Public Class insatu
         bqx += 3
 
         Flen = 9
+        My_Font.Dispose()
         My_Font = New System.Drawing.Font(ma.mh.InsatuFont, Flen, FontStyle.Regular)
 
         ' タイトル
@@ -123,6 +124,7 @@ Partial Public Class insatu
         bqx -= 1
 
         Flen = 8
+        My_Font.Dispose()
         My_Font = New System.Drawing.Font(ma.mh.InsatuFont, Flen, FontStyle.Regular)
 
         ' ++++  X方向  ++++++++++++++++++++++++++++++++++++++++++++
@@ -268,9 +270,9 @@ Partial Public Class insatu
             mytop = bqx + i * 3
             Gs.DrawString(btv, My_Font, Brushes.Black, myleft, mytop)
 
-            ' Reaching 70 Y rows skips both extra sections, not just the rest of the Y rows.
+            ' At most 70 Y rows are printed. This exit still lets the extra sections run.
             If i = 70 Then
-                GoTo SeinoSkip
+                Exit For
             End If
 
         Next
@@ -282,7 +284,7 @@ Partial Public Class insatu
         End If
 
         ' ++++  X方向 追加分  ++++++++++++++++++++++++++++++++++++++
-        If ma.mh.Seino_KabeMaisuDataX(bpn) = 0 Then
+        If ma.mh.Seino_KabeMaisuDataX(bpn) = 0 OrElse ma.mh.KabeMaisuDataX(bpn) >= 70 Then
         Else
             ' Extra walls continue below the regular rows of the same direction, at row
             ' KabeMaisuDataX + i.
@@ -363,7 +365,7 @@ Partial Public Class insatu
         End If
 
         ' ++++  Y方向 追加分  ++++++++++++++++++++++++++++++++++++++
-        If ma.mh.Seino_KabeMaisuDataY(bpn) = 0 Then
+        If ma.mh.Seino_KabeMaisuDataY(bpn) = 0 OrElse ma.mh.KabeMaisuDataY(bpn) >= 70 Then
         Else
             For i = 1 To CInt(ma.mh.Seino_KabeMaisuDataY(bpn))
 
@@ -437,12 +439,15 @@ Partial Public Class insatu
 SeinoSkip:
 
         ' The table height uses the larger combined row count of the two directions. The count is
-        ' uncapped even when rows were cut at 70. For example, with X 12+2 and Y 10, i is 14 and
+        ' capped at 70, matching the rows printed. For example, with X 12+2 and Y 10, i is 14 and
         ' bqx advances 5 + 42 = 47.
         If ma.mh.KabeMaisuDataX(bpn) + ma.mh.Seino_KabeMaisuDataX(bpn) < ma.mh.KabeMaisuDataY(bpn) + ma.mh.Seino_KabeMaisuDataY(bpn) Then
             i = CInt(ma.mh.KabeMaisuDataY(bpn) + ma.mh.Seino_KabeMaisuDataY(bpn))
         Else
             i = CInt(ma.mh.KabeMaisuDataX(bpn) + ma.mh.Seino_KabeMaisuDataX(bpn))
+        End If
+        If i > 70 Then
+            i = 70
         End If
 
         bqx = bqx + 5 + i * 3
@@ -450,6 +455,7 @@ SeinoSkip:
         bra = bqx
 
         Flen = 9
+        My_Font.Dispose()
         My_Font = New System.Drawing.Font(ma.mh.InsatuFont, Flen, FontStyle.Regular)
         bqx += 3
 
@@ -489,12 +495,16 @@ SeinoSkip:
         Gs.DrawLine(My_Pen, CSng(ma.mh.PLeft + 91), bqz, CSng(ma.mh.PLeft + 91), bqx)
         Gs.DrawLine(My_Pen, CSng(ma.mh.PLeft), bra, CSng(ma.mh.PLeft + 181), bra)
 
+        My_Font.Dispose()
+        My_Pen.Dispose()
+        sf.Dispose()
         Exit Sub
 
 ErrorHandler:
 
         ' The notice is 72-point bold gray, in the font named by Ό.
         Flen = 72
+        My_Font.Dispose()
         My_Font = New System.Drawing.Font(ma.ml.Ό(), Flen, FontStyle.Bold)
         btv = ma.ml.nxn()
         sz = Gs.MeasureString(btv, My_Font, 5000, sf)
@@ -502,6 +512,9 @@ ErrorHandler:
         myleft = 105 - sz.Width / 2
         mytop = CSng(ma.mh.PTop + 140 - sz.Height / 2)
         Gs.DrawString(btv, My_Font, Brushes.Gray, myleft, mytop)
+        My_Font.Dispose()
+        My_Pen.Dispose()
+        sf.Dispose()
 
     End Sub
 
