@@ -73,6 +73,7 @@ Partial Public Class insatu
         ' The heading rows sit above the top margin, 3 mm apart at PTop - 10, - 7, - 4 and - 1.
         ' That leaves room for an 8 point line.
         fontSize = 8
+        fnt.Dispose()
         fnt = New Font(ma.mh.InsatuFont, fontSize, FontStyle.Regular)
         x = ma.mh.PLeft
         y = ma.mh.PTop - 10
@@ -112,6 +113,7 @@ Partial Public Class insatu
         bqx = ma.mh.PTop + 15
 
         fontSize = 14
+        fnt.Dispose()
         fnt = New Font(ma.mh.InsatuFont, fontSize, FontStyle.Regular)
         btv = ma.ml.Μύ()
         textSize = g.MeasureString(btv, fnt, 1000, fmt)
@@ -123,6 +125,7 @@ Partial Public Class insatu
 
 
         fontSize = 10
+        fnt.Dispose()
         fnt = New Font(ma.mh.InsatuFont, fontSize, FontStyle.Regular)
         bqx = bqx + 20
 
@@ -755,6 +758,10 @@ Partial Public Class insatu
             ' This is the last row on the page, so bqx is not moved on.
             g.DrawString(btv, fnt, Brushes.Black, x, y)
         End If
+        fnt.Dispose()
+        fmt.Dispose()
+        blackPen.Dispose()
+        blackBrush.Dispose()
     End Sub
 
 
