@@ -96,6 +96,7 @@ Partial Public Class insatu
 
         ' Header lines use 8 pt text placed 3 mm apart above PTop.
         yy = 8
+        gp.Dispose()
         gp = New Drawing.Font(ma.mh.InsatuFont, yy, Drawing.FontStyle.Regular)
 
         xp = ma.mh.PLeft
@@ -139,6 +140,7 @@ Partial Public Class insatu
         bqx = ma.mh.PTop + 15
 
         yy = 14
+        gp.Dispose()
         gp = New Drawing.Font(ma.mh.InsatuFont, yy, Drawing.FontStyle.Regular)
         btv = ma.ml.Μύ()
         ss2 = aa.MeasureString(btv, gp, 1000, sf)
@@ -155,6 +157,7 @@ Partial Public Class insatu
         k = 1
 
         yy = 10
+        gp.Dispose()
         gp = New Drawing.Font(ma.mh.InsatuFont, yy, Drawing.FontStyle.Regular)
 
         bqx = bqx + 20
@@ -1176,5 +1179,9 @@ GTO没2:
 
         End If
 
+        gp.Dispose()
+        myPen.Dispose()
+        sb.Dispose()
+        sf.Dispose()
     End Sub
 End Class
