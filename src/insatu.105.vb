@@ -39,6 +39,7 @@ Partial Public Class insatu
         On Error GoTo 補正エラー
         On Error GoTo 補正エラー
         fontSize = 12
+        fnt.Dispose()
         fnt = New System.Drawing.Font(ma.mh.InsatuFont, fontSize, System.Drawing.FontStyle.Regular)
 
         If ma.mh.TaiSinTokyu = 1 Then
@@ -66,6 +67,7 @@ Partial Public Class insatu
         gr.DrawString(btv, fnt, System.Drawing.Brushes.Black, x, y)
 
         fontSize = 9
+        fnt.Dispose()
         fnt = New System.Drawing.Font(ma.mh.InsatuFont, fontSize, System.Drawing.FontStyle.Regular)
 
         ' Throughout, 0.1 is used for inner rules and 0.3 for the outer frame and table edges.
@@ -1013,6 +1015,7 @@ jump5:
 
             If bul Then
                 fontSize = 9
+                fnt.Dispose()
                 fnt = New Font(ma.mh.InsatuFont, fontSize, FontStyle.Regular)
                 ' Rows in these tables are 6 units tall, using 3-unit steps, unlike the 8-unit
                 ' rows above.
@@ -1249,6 +1252,7 @@ jump6:
                 Dim i As Integer
                 Dim j As Integer
                 Dim isWall As Object
+                Dim upperWallCount As Integer = 0
 
                 If ma.mh.Kaidate = 1 Then
                     btv = ma.ml.mzp
@@ -1290,6 +1294,7 @@ jump6:
                             bsq = bsq + 1
                         End If
                     Next
+                    upperWallCount = bsq
                     If bsq = 0 Then
                         btv = ma.ml.mrf
                     Else
@@ -1367,13 +1372,16 @@ jump6:
                 gr.DrawLine(pen, ma.mh.PLeft + 126, bqz, ma.mh.PLeft + 126, bqx)
 
                 ' Here bsq holds only the ground-floor count. The footnote is skipped only when
-                ' that count and all four JUNKabeRyo15 values are zero.
-                If ma.mh.Seino_JUNKabeRyoX15(1) = 0 And ma.mh.Seino_JUNKabeRyoX15(2) = 0 And ma.mh.Seino_JUNKabeRyoY15(1) = 0 And ma.mh.Seino_JUNKabeRyoY15(2) = 0 And bsq = 0 Then
+                ' that count, the upper-floor count and all four JUNKabeRyo15 values are zero.
+                If ma.mh.Seino_JUNKabeRyoX15(1) = 0 And ma.mh.Seino_JUNKabeRyoX15(2) = 0 And ma.mh.Seino_JUNKabeRyoY15(1) = 0 And ma.mh.Seino_JUNKabeRyoY15(2) = 0 And bsq = 0 And upperWallCount = 0 Then
+                    pen.Dispose()
+                    fnt.Dispose()
                     Exit Sub
                 End If
                 ' The footnote is set in 7 point type, right-aligned to the table edge just below
                 ' the frame.
                 fontSize = 7
+                fnt.Dispose()
                 fnt = New Font(ma.mh.InsatuFont, fontSize, FontStyle.Regular)
                 bqx = bqx + 2
                 btv = ma.ml.Μξ
@@ -1382,15 +1390,19 @@ jump6:
                 y = bqx - sz.Height / 2
                 gr.DrawString(btv, fnt, System.Drawing.Brushes.Black, x, y)
                 fontSize = 9
+                fnt.Dispose()
                 fnt = New Font(ma.mh.InsatuFont, fontSize, FontStyle.Regular)
             End If
         End If
+        pen.Dispose()
+        fnt.Dispose()
         ' Without this exit, the normal path would fall through into the error drawing.
         Exit Sub
         'ここから下は、従来のエラーの場合
 補正エラー:
         ' The font name comes from ma.ml.Ό rather than InsatuFont.
         fontSize = 72
+        fnt.Dispose()
         fnt = New System.Drawing.Font(ma.ml.Ό, fontSize, System.Drawing.FontStyle.Bold)
         btv = ma.ml.nxn
         sz = gr.MeasureString(btv, fnt, 5000, sf)
@@ -1398,6 +1410,8 @@ jump6:
         x = 105 - sz.Width / 2
         y = ma.mh.PTop + 140 - sz.Height / 2
         gr.DrawString(btv, fnt, System.Drawing.Brushes.Gray, x, y)
+        pen.Dispose()
+        fnt.Dispose()
     End Sub
 
 #End Region
