@@ -83,6 +83,7 @@ Partial Public Class insatu
         End If
 
         fntSize = 8
+        Fnt.Dispose()
         Fnt = New Font(ma.mh.InsatuFont, fntSize, FontStyle.Regular)
 
         文字位置 = ma.mh.PLeft
@@ -143,6 +144,7 @@ Partial Public Class insatu
         '20190622
         If 図面種 = 1.4 Then
             fntSize = 72
+            Fnt.Dispose()
             Fnt = New Font(ma.ml.Ό(), fntSize, FontStyle.Bold)
             計 = ma.ml.sng()
 
@@ -175,6 +177,7 @@ Partial Public Class insatu
         Else
             '20190622
             fntSize = 72
+            Fnt.Dispose()
             Fnt = New Font(ma.ml.Ό(), fntSize, FontStyle.Bold)
             計 = ma.ml.nsq()
 
@@ -206,6 +209,7 @@ Partial Public Class insatu
         End If
 
         fntSize = 10.5
+        Fnt.Dispose()
         Fnt = New Font(ma.mh.InsatuFont, fntSize, FontStyle.Regular)
         If Checkページ印刷.Checked = True Then
 
@@ -268,6 +272,9 @@ Partial Public Class insatu
             End If
         End If
 
+        Fnt.Dispose()
+        drawPen.Dispose()
+        SolidBrushDraw.Dispose()
     End Sub
 
     ''' <summary>
