@@ -604,6 +604,8 @@ Partial Public Class insatu
                                 e.HasMorePages = False
                                 Exit Sub
                             End If
+                        Else
+                            表紙印刷順 = 表紙印刷順 + 1
                         End If
 
                     Case 20  '目次
@@ -2780,7 +2782,8 @@ Print_Page5_1:
                 End If
 軸組斜め施工範囲:
                 If SETUGO_NASHI <> 0 Then
-                    Exit Sub
+                    bpn = 1
+                    Exit Do
                 End If
                 ' Moves to the next NanameSinData row, and bpn = 2 marks that another frame
                 ' page follows. When NTori reaches NanameSinCount, the section ends.
