@@ -94,12 +94,14 @@ Partial Public Class insatu
                                 ' The brush starts white to blank the area. It is replaced by the
                                 ' outline colour before the label, so the text comes out blue or
                                 ' black, never white.
+                                ReleaseDrawObjects(GaijiBrush1, GaijiBrush2, kaitenPen, myFont)
                                 GaijiBrush1 = New System.Drawing.SolidBrush(System.Drawing.Color.White)
                                 ' With GRIDinsatuCHK set, the area is not blanked, so whatever was
                                 ' drawn underneath stays visible through it.
                                 If ma.mh.GRIDinsatuCHK = False Then
                                     aa.FillRectangle(GaijiBrush1, waku)
                                 End If
+                                GaijiBrush1.Dispose()
                                 ' The hatch is applied only when the area text equals ma.ml.ҹ()
                                 ' and BalPriChk is off. It goes over the white fill and under the
                                 ' outline, so the outline is never hidden by it.
@@ -219,6 +221,7 @@ Partial Public Class insatu
                                 ptX(n) = Int(Val(tenzure4(n)))
                                 ptY(n) = Int(Val(hissu4(n)))
                             Next
+                            ReleaseDrawObjects(GaijiBrush1, GaijiBrush2, kaitenPen, myFont)
                             If Checkカラー印刷.Checked = True Then
                                 GaijiBrush1 = New System.Drawing.SolidBrush(System.Drawing.Color.White)
                                 kaitenPen = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
@@ -239,6 +242,7 @@ Partial Public Class insatu
                                 aa.FillPolygon(GaijiBrush2, myPoint4)
                             End If
                             aa.DrawPolygon(kaitenPen, myPoint4)
+                            ReleaseDrawObjects(GaijiBrush1, kaitenPen)
                             ' The brush becomes the outline colour only after the polygon is
                             ' filled and outlined. Moving this above the fill would paint the
                             ' whole area blue or black.
@@ -320,6 +324,7 @@ Partial Public Class insatu
                                 ptX(n) = Int(Val(tenzure4(n)))
                                 ptY(n) = Int(Val(hissu4(n)))
                             Next n
+                            ReleaseDrawObjects(GaijiBrush1, GaijiBrush2, kaitenPen, myFont)
                             If Checkカラー印刷.Checked = True Then
                                 GaijiBrush1 = New System.Drawing.SolidBrush(System.Drawing.Color.White)
                                 kaitenPen = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
@@ -338,6 +343,7 @@ Partial Public Class insatu
                                 aa.FillPolygon(GaijiBrush2, myPoint4)
                             End If
                             aa.DrawPolygon(kaitenPen, myPoint4)
+                            ReleaseDrawObjects(GaijiBrush1, kaitenPen)
                             If Checkカラー印刷.Checked = True Then
                                 GaijiBrush1 = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                                 kaitenPen = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
@@ -957,10 +963,12 @@ Partial Public Class insatu
                     End If
                     ' Blanking uses white regardless of the colour setting; only the outline and
                     ' text take blue or black.
+                    ReleaseDrawObjects(GaijiBrush1, GaijiBrush2, kaitenPen, myFont)
                     GaijiBrush1 = New System.Drawing.SolidBrush(System.Drawing.Color.White)
                     If ma.mh.GRIDinsatuCHK = False Then
                         aa.FillPolygon(GaijiBrush1, myPoint4)
                     End If
+                    GaijiBrush1.Dispose()
                     If Checkカラー印刷.Checked = True Then
 
                         ' The hatch test uses the first line's text held in kaitenStr.
@@ -1011,6 +1019,13 @@ Partial Public Class insatu
 100:
             Next i
         End If
+        ReleaseDrawObjects(GaijiBrush1, GaijiBrush2, kaitenPen, myFont, mystringformat)
+    End Sub
+
+    Private Sub ReleaseDrawObjects(ByVal ParamArray items() As IDisposable)
+        For Each item As IDisposable In items
+            If item IsNot Nothing Then item.Dispose()
+        Next
     End Sub
 
 End Class
