@@ -49,9 +49,8 @@ Partial Public Class insatu
 
         Dim SubLocation As Integer
         For SubLocation = 0 To 給紙SUBList.Items.Count - 1
-            ' The match is by substring, not index, so the first tray whose text contains the
-            ' chosen name wins.
-            If InStr(給紙SUBList.Items(SubLocation).ToString, Combo給紙.SelectedItem) > 0 Then
+            ' The match is by index, since both lists hold the trays in the same order.
+            If SubLocation = Combo給紙.SelectedIndex Then
 
                 給紙SUBList.SelectedIndex = SubLocation
                 Exit For
