@@ -72,9 +72,9 @@ Partial Public Class insatu
             btData(j, 4) = btomoji
         Next
 
-        ' Up to 51 rows are filled, but the count is capped at 32.
-        If ListBox4.Items.Count > 32 Then
-            btDataMax = 32
+        ' Up to 51 rows are filled, and the count is capped at 51.
+        If ListBox4.Items.Count > 51 Then
+            btDataMax = 51
         Else
             btDataMax = ListBox4.Items.Count
         End If
