@@ -24,6 +24,7 @@ Partial Public Class insatu
         ' so this triangle is never drawn.
         polygon = New Point() {New Point(-3000, -3000), New Point(-1000, -3000), New Point(-2500, -500)}
         brush = New SolidBrush(ColorTranslator.FromOle(RGB(245, 255, 255)))
+        brush.Dispose()
         ' In colour mode the fill is a pale tint. RGB packs red into the low byte and FromOle
         ' reads it the same way, giving red 245, green 255, blue 255. Otherwise the fill is plain
         ' white, so the region prints without a tint.
@@ -154,6 +155,8 @@ Err:
             Next
 
         End If
+
+        brush.Dispose()
 
     End Sub
 
