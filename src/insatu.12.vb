@@ -59,6 +59,7 @@ Partial Public Class insatu
                 btv &= ma.ml.Λө()
             End If
         End If
+        fnt.Dispose()
         fontSize = 8
         fnt = New Font(ma.mh.InsatuFont, fontSize, FontStyle.Regular)
         x = ma.mh.PLeft
@@ -112,6 +113,7 @@ Partial Public Class insatu
             End If
         End If
         If bto = 1.4 Then
+            fnt.Dispose()
             fontSize = 72
             fnt = New Font(ma.ml.Ό(), fontSize, FontStyle.Bold)
             btw = ma.ml.sng()
@@ -135,6 +137,7 @@ Partial Public Class insatu
             g.DrawString(btw, fnt, Brushes.Gray, x, y)
 
         Else
+            fnt.Dispose()
             fontSize = 72
             fnt = New Font(ma.ml.Ό(), fontSize, FontStyle.Bold)
             btw = ma.ml.nsq()
@@ -156,6 +159,7 @@ Partial Public Class insatu
             y = (ma.mh.PTop + 240) - (sz.Height / 2)
             g.DrawString(btw, fnt, Brushes.Gray, x, y)
         End If
+        fnt.Dispose()
         fontSize = 10.5
         fnt = New Font(ma.mh.InsatuFont, fontSize, FontStyle.Regular)
         If Checkページ印刷.Checked = True Then
@@ -206,5 +210,8 @@ Partial Public Class insatu
                 g.DrawString(btv, fnt, Brushes.Black, x, y)
             End If
         End If
+        fnt.Dispose()
+        pen.Dispose()
+        brush.Dispose()
     End Sub
 End Class
