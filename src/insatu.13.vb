@@ -123,6 +123,7 @@ Partial Public Class insatu
                                 ' White fill first, hatch second, outline last, so the outline
                                 ' stays on top of both fills. With GRIDinsatuCHK True the interior
                                 ' is not painted white, and whatever lies beneath shows through.
+                                brs.Dispose()
                                 brs = New SolidBrush(Color.White)
                                 If ma.mh.GRIDinsatuCHK = False Then
                                     GG.FillRectangle(brs, sRect)
@@ -133,6 +134,7 @@ Partial Public Class insatu
                                     ' ma.ml.ҹ(), and only while BalPriChk is False. Row K is the
                                     ' fourth matching line, so that line's name decides.
                                     If ma.mh.CadData(K, 5) = ma.ml.ҹ() And ma.mh.BalPriChk = False Then
+                                        BBRSh.Dispose()
                                         BBRSh = New System.Drawing.Drawing2D.HatchBrush(System.Drawing.Drawing2D.HatchStyle.ForwardDiagonal, Color.Black, Color.White)
                                         GG.FillRectangle(BBRSh, sRect)
                                     End If
@@ -140,6 +142,7 @@ Partial Public Class insatu
                                     ' red 51, green 0, blue 204. The brs set here is also the
                                     ' brush the name is written with below, so outline and text
                                     ' share a colour.
+                                    brs.Dispose() : pn.Dispose()
                                     brs = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
                                     pn = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
                                     ' The pen width is scaled by GG's transform like the
@@ -148,9 +151,11 @@ Partial Public Class insatu
                                     GG.DrawRectangle(pn, sRect)
                                 Else
                                     If ma.mh.CadData(K, 5) = ma.ml.ҹ() And ma.mh.BalPriChk = False Then
+                                        BBRSh.Dispose()
                                         BBRSh = New System.Drawing.Drawing2D.HatchBrush(System.Drawing.Drawing2D.HatchStyle.ForwardDiagonal, Color.Black, Color.White)
                                         GG.FillRectangle(BBRSh, sRect)
                                     End If
+                                    brs.Dispose() : pn.Dispose()
                                     brs = New SolidBrush(Color.Black)
                                     pn = New Pen(Brushes.Black)
                                     pn.Width = 20
@@ -166,6 +171,7 @@ Partial Public Class insatu
                                 ' A new Font is built for every shape drawn. The family is
                                 ' ma.ml.kty() or ma.ml.nri(), chosen by comparing InsatuFont with
                                 ' ma.ml.Ό().
+                                MOJIfont.Dispose()
                                 If ma.mh.InsatuFont = ma.ml.Ό() Then
                                     MOJIfont = New Font(ma.ml.kty(), FontSizeX, FontStyle.Regular)
                                 Else
@@ -258,6 +264,7 @@ Partial Public Class insatu
                                 POy(M) = Int(Val(bsm(M)))
                             Next
 
+                            brs.Dispose() : pn.Dispose()
                             If Checkカラー印刷.Checked = True Then
                                 brs = New SolidBrush(Color.White)
                                 pn = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
@@ -283,6 +290,7 @@ Partial Public Class insatu
                                 GG.FillPolygon(brs, Points)
                             End If
                             If ma.mh.CadData(K, 5) = ma.ml.ҹ() And ma.mh.BalPriChk = False Then
+                                BBRSh.Dispose()
                                 BBRSh = New System.Drawing.Drawing2D.HatchBrush(System.Drawing.Drawing2D.HatchStyle.ForwardDiagonal, Color.Black, Color.White)
                                 GG.FillPolygon(BBRSh, Points)
                             End If
@@ -293,6 +301,7 @@ Partial Public Class insatu
                             ' Same size and font rule as for plain walls.
                             FontSizeX = 800 / (1 + brh)
                             If bto = 1.4 Then : FontSizeX = Fix(FontSizeX / 1.4) : End If
+                            MOJIfont.Dispose()
                             If ma.mh.InsatuFont = ma.ml.Ό() Then
                                 MOJIfont = New Font(ma.ml.kty(), FontSizeX, FontStyle.Regular)
                             Else
@@ -365,6 +374,7 @@ Partial Public Class insatu
                                 POy(M) = Int(Val(bsm(M)))
                             Next
 
+                            brs.Dispose() : pn.Dispose()
                             If Checkカラー印刷.Checked = True Then
                                 brs = New SolidBrush(Color.White)
                                 pn = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
@@ -383,12 +393,14 @@ Partial Public Class insatu
                                 GG.FillPolygon(brs, Points)
                             End If
                             If ma.mh.CadData(K, 5) = ma.ml.ҹ() And ma.mh.BalPriChk = False Then
+                                BBRSh.Dispose()
                                 BBRSh = New System.Drawing.Drawing2D.HatchBrush(System.Drawing.Drawing2D.HatchStyle.ForwardDiagonal, Color.Black, Color.White)
                                 GG.FillPolygon(BBRSh, Points)
                             End If
                             GG.DrawPolygon(pn, Points)
                             FontSizeX = 800 / (1 + brh)
                             If bto = 1.4 Then : FontSizeX = Fix(FontSizeX / 1.4) : End If
+                            MOJIfont.Dispose()
                             If ma.mh.InsatuFont = ma.ml.Ό() Then
                                 MOJIfont = New Font(ma.ml.kty(), FontSizeX, FontStyle.Regular)
                             Else
@@ -947,6 +959,7 @@ Partial Public Class insatu
                     End Select
 
 
+                    brs.Dispose() : pn.Dispose()
                     If Checkカラー印刷.Checked = True Then
                         brs = New SolidBrush(Color.White)
                         pn = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
@@ -961,6 +974,7 @@ Partial Public Class insatu
                     End If
                     ' Hatching is decided by the first line's name, held in MojiData.
                     If MojiData = ma.ml.ҹ() And ma.mh.BalPriChk = False Then
+                        BBRSh.Dispose()
                         BBRSh = New System.Drawing.Drawing2D.HatchBrush(System.Drawing.Drawing2D.HatchStyle.ForwardDiagonal, Color.Black, Color.White)
                         GG.FillPolygon(BBRSh, Points)
                     End If
@@ -969,6 +983,7 @@ Partial Public Class insatu
                     ' Same size and font rule as for plain walls.
                     FontSizeX = 800 / (1 + brh)
                     If bto = 1.4 Then : FontSizeX = Fix(FontSizeX / 1.4) : End If
+                    MOJIfont.Dispose()
                     If ma.mh.InsatuFont = ma.ml.Ό() Then
                         MOJIfont = New Font(ma.ml.kty(), FontSizeX, FontStyle.Regular)
                     Else
@@ -995,6 +1010,7 @@ Partial Public Class insatu
 次の高さ床:
             Next
         End If
+        BBRSh.Dispose() : pn.Dispose() : brs.Dispose() : MOJIfont.Dispose()
 
     End Sub
 
