@@ -122,6 +122,8 @@ Partial Public Class insatu
                                     ' then carries on with the next b1.
                                     If mh.TaiyoPmenseki = 0 Then Exit For
                                     If Not (mh.KeisanHoho = 11 And mh.建物重量選択Chk) Then Exit For
+                                    Pen21.Dispose()
+                                    br21.Dispose()
                                     If Me.Checkカラー印刷.Checked Then
                                         br21 = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(4, 124, 32)))
                                         Pen21 = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(4, 124, 32)))
@@ -137,6 +139,8 @@ Partial Public Class insatu
                                     Pen21.DashStyle = Drawing2D.DashStyle.DashDot
                                 Else
                                     If mh.CadData(i, 15) = 1 Then Exit For
+                                    Pen21.Dispose()
+                                    br21.Dispose()
                                     If Me.Checkカラー印刷.Checked Then
                                         br21 = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0)))
                                         Pen21 = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0)))
@@ -213,6 +217,8 @@ Partial Public Class insatu
                             If mh.CadData(i, 15) = 1 And mh.TaiyoPsentakuNo <> 4 Then
                                 If mh.TaiyoPmenseki = 0 Then Exit For
                                 If Not (mh.KeisanHoho = 11 And mh.建物重量選択Chk) Then Exit For
+                                Pen21.Dispose()
+                                br21.Dispose()
                                 If Me.Checkカラー印刷.Checked Then
                                     br21 = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(4, 124, 32)))
                                     Pen21 = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(4, 124, 32)))
@@ -226,6 +232,8 @@ Partial Public Class insatu
                                 Pen21.DashStyle = Drawing2D.DashStyle.DashDot
                             Else
                                 If mh.CadData(i, 15) = 1 Then Exit For
+                                Pen21.Dispose()
+                                br21.Dispose()
                                 If Checkカラー印刷.Checked Then
                                     br21 = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0)))
                                     Pen21 = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0)))
@@ -258,5 +266,7 @@ Partial Public Class insatu
                 Next i
             Next b1
         End If
+        Pen21.Dispose()
+        br21.Dispose()
     End Sub
 End Class
