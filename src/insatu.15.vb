@@ -32,6 +32,8 @@ Partial Public Class insatu
         ReDim holl(3)
 
         If bta <> True Then
+            BR.Dispose()
+            LineG.Dispose()
             Exit Sub
         End If
 
@@ -89,6 +91,8 @@ Partial Public Class insatu
                                 rec.Y = Int(Val(mh.wyy1))
                                 rec.Width = Int(Math.Abs(Val(mh.wxx1) - Val(mh.wxx2)))
                                 rec.Height = Int(Math.Abs(Val(mh.wyy1) - Val(mh.wyy2)))
+                                BR.Dispose()
+                                LineG.Dispose()
                                 BR = New SolidBrush(Color.White)
                                 ' The white fill comes before the outline so it cannot cover the
                                 ' dashed border. With grid printing the fill is skipped, so the
@@ -145,6 +149,8 @@ Partial Public Class insatu
                                 bqa(3, 0) = mh.CadData(ic, 1)
                                 bqa(3, 1) = mh.CadData(ic, 2)
                             End If
+                            BR.Dispose()
+                            LineG.Dispose()
 
                             For j = 0 To 3
                                 kak(j) = Int(Val(bsl(j)))
@@ -204,6 +210,8 @@ Partial Public Class insatu
                             End If
                             mh.CadData(ic, 7) = 7
                             mh.CadData(ic, 10) = 8
+                            BR.Dispose()
+                            LineG.Dispose()
                             ' Four corners are copied here, but only the first three form the
                             ' polygon.
                             For j = 0 To 3
@@ -234,6 +242,8 @@ Partial Public Class insatu
 
         End If
 
+        BR.Dispose()
+        LineG.Dispose()
     End Sub
 
 End Class
