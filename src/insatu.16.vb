@@ -98,12 +98,14 @@ Partial Public Class insatu
                                 wrect.Width = CInt(Int(Math.Abs(Val(wxx1) - Val(wxx2))))
                                 wrect.Height = CInt(Int(Math.Abs(Val(wyy1) - Val(wyy2))))
                                 '面塗り
+                                b.Dispose()
                                 b = New SolidBrush(Color.White)
                                 ' The fill comes before the outline so that the white does not
                                 ' cover the dashed border. When GRIDinsatuCHK is set, only the
                                 ' outline is drawn.
                                 If GRIDinsatuCHK = False Then g.FillRectangle(b, wrect)
                                 '枠描く線の設定
+                                p.Dispose()
                                 If Checkカラー印刷.Checked = True Then
                                     p = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
                                 Else
@@ -158,6 +160,8 @@ Partial Public Class insatu
                                 txx(ii) = Int(Val(tempxx(ii)))
                                 tyy(ii) = Int(Val(tempyy(ii)))
                             Next
+                            b.Dispose()
+                            p.Dispose()
                             If Checkカラー印刷.Checked = True Then
                                 b = New SolidBrush(Color.White)
                                 p = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
@@ -217,6 +221,8 @@ Partial Public Class insatu
                                 txx(ii) = Int(Val(tempxx(ii)))
                                 tyy(ii) = Int(Val(tempyy(ii)))
                             Next
+                            b.Dispose()
+                            p.Dispose()
                             If Checkカラー印刷.Checked = True Then
                                 b = New SolidBrush(Color.White)
                                 p = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
@@ -238,6 +244,8 @@ Partial Public Class insatu
                 Next
             Next
         End If
+        p.Dispose()
+        b.Dispose()
 
     End Sub
 
@@ -269,12 +277,14 @@ Partial Public Class insatu
                 txy(2) = Val(CadData(i, 2))
                 txy(3) = Val(CadData(i, 3))
                 txy(4) = Val(CadData(i, 4))
+                p.Dispose()
                 p = New Pen(Brushes.White)
                 p.Width = 50
                 p.DashStyle = Drawing2D.DashStyle.Solid
                 g.DrawLine(p, txy(1), txy(2), txy(3), txy(4))
             End If
         Next
+        p.Dispose()
     End Sub
 
 End Class
