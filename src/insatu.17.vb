@@ -61,6 +61,7 @@ Partial Public Class insatu
         End If
 
         fontSize = 8.0!
+        drawFont.Dispose()
         drawFont = New Font(ma.mh.InsatuFont, fontSize, FontStyle.Regular)
         x = ma.mh.PLeft
 
@@ -114,6 +115,7 @@ Partial Public Class insatu
         End If
         ' The watermark is drawn five times, 50 mm apart from PTop+40 to PTop+240, each copy
         ' centred on x=205 (or 105) and on its own y.
+        drawFont.Dispose()
         If bto = 1.4 Then
             fontSize = 72.0!
             drawFont = New Font(ma.ml.Ό(), fontSize, FontStyle.Bold)
@@ -162,6 +164,7 @@ Partial Public Class insatu
 
 
         fontSize = 10.5!
+        drawFont.Dispose()
         drawFont = New Font(ma.mh.InsatuFont, fontSize, FontStyle.Regular)
         If Checkページ印刷.Checked Then
             ' btg is the running page counter. For bpj 31 or 32 it jumps to the bth value only
@@ -208,6 +211,9 @@ Partial Public Class insatu
             End If
             pageGraphics.DrawString(btv, drawFont, Brushes.Black, x, y)
         End If
+        drawFont.Dispose()
+        blackPen.Dispose()
+        blackBrush.Dispose()
     End Sub
 
     ''' <summary>
