@@ -81,6 +81,7 @@ Partial Public Class insatu
         ' ab(1) and ab(2) are the half-extents, and the border is drawn at ± these values.
         ab(1) = Int(bqk)
         ab(2) = Int(bql)
+        ai.Dispose()
         If Checkカラー印刷.Checked = True Then
             ai = New Pen(Brushes.Orange)
             ' Pen width is in drawing units and is scaled with them. At brh = 1, 30 × 0.0085 ≈
@@ -111,6 +112,7 @@ Partial Public Class insatu
 
 
         End If
+        ah.Dispose()
         If Checkカラー印刷.Checked = True Then
             ah = New SolidBrush(Color.Red)
         Else
@@ -122,6 +124,7 @@ Partial Public Class insatu
         aa.ScaleTransform(1, -1)
         ' brh is at most 0.0085 here, so the size stays near 900, e.g. 900 / 1.0085 ≈ 892.4.
         ag = 900 / (1 + brh)
+        ac.Dispose()
         If ma.mh.InsatuFont = ma.ml.Ό() Then
             ac = New Font(ma.ml.kty(), ag, FontStyle.Regular)
         Else
@@ -140,8 +143,10 @@ Partial Public Class insatu
         aa.DrawString(btv, ac, ah, aj, ak)
 
         aa.ScaleTransform(1, -1)
+        ah.Dispose()
         ah = New SolidBrush(Color.Black)
         ag = 600 / (1 + brh)
+        ac.Dispose()
         If ma.mh.InsatuFont = ma.ml.Ό() Then
             ac = New Font(ma.ml.kty(), ag, FontStyle.Regular)
         Else
@@ -178,6 +183,7 @@ Partial Public Class insatu
                 GoTo aac
             End If
             If Checkグリッド印刷.Checked = True Then
+                ai.Dispose()
                 ai = New Pen(Brushes.Black)
                 ai.DashStyle = Drawing2D.DashStyle.Dot
                 ai.Width = 10
@@ -217,6 +223,7 @@ aac:
                 GoTo aad
             End If
             If Checkグリッド印刷.Checked = True Then
+                ai.Dispose()
                 ai = New Pen(Brushes.Black)
                 ai.DashStyle = Drawing2D.DashStyle.Dot
                 ai.Width = 10
@@ -229,5 +236,9 @@ aac:
             End If
 aad:
         Next ae
+        ai.Dispose()
+        ah.Dispose()
+        ac.Dispose()
+        al.Dispose()
     End Sub
 End Class
