@@ -666,12 +666,11 @@ muy:
                 txt充足率(cc + 2) = ""
             Next cc
 
-            ' This is the same zero guard for the performance figures, but Exit Sub leaves
-            ' Load altogether. In that case the printer list, copies count, paper source,
-            ' warnings and every enable/disable step below do not run.
+            ' This is the same zero guard for the performance figures: it skips only the
+            ' performance summary, and the rest of Load still runs.
             For cc = 0 To Kaidate
                 If Seino_HituyoKabeRyoX(cc + 1) = 0 Or Seino_HituyoKabeRyoY(cc + 1) = 0 Then  '無し用
-                    Exit Sub
+                    GoTo seinoNasi
                 End If
             Next
 
@@ -755,6 +754,7 @@ muy:
 
         End If
 
+seinoNasi:
         For cc = 1 To LineCount '軸組準耐力壁
             If CadData(cc, 0) = 41 Then
                 bul = True
@@ -1092,7 +1092,7 @@ msh:
                 Check性能胴差通し柱.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
             End If
         End If
-        Check壁率比.Checked = True
+        If Not (txt材料表内容(0) = ml.get_sinndan() And txt伏図内容(0) = ml.get_sinndan()) Then Check壁率比.Checked = True
         Check14床面積.Checked = True
 
         ' The column-load diagram needs method 11, at least one column-load entry and print
