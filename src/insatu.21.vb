@@ -39,6 +39,7 @@ Partial Public Class insatu
                 If JusokuData(i, 0) = 1 + n _
                         And JusokuData(i, 8) = カウンタ _
                         And JusokuData(i, 9) = (n * 2 + j) Then
+                    myPen.Dispose()
                     If Checkカラー印刷.Checked = True Then
                         myPen = New Pen(Brushes.Red)
                     Else
@@ -56,6 +57,7 @@ Partial Public Class insatu
         Next j
 
         ' At the 1.4 scale the label size is Fix(800 / 1.4) = 571.
+        myFont.Dispose()
         myFontSize = 800
         If 拡大率 = 1.4 Then
             myFontSize = Fix(myFontSize / 1.4)
@@ -68,6 +70,9 @@ Partial Public Class insatu
 
         'XM　用
         If MaxWidthY1(カウンタ) = MaxWidthY2(カウンタ) Then
+            myPen.Dispose()
+            mySS.Dispose()
+            myFont.Dispose()
             Exit Sub
         ElseIf MaxWidthY1(カウンタ) < MaxWidthY2(カウンタ) Then
             スパン4 = Fix((MaxWidthY2(カウンタ) - MaxWidthY1(カウンタ)) / 4 + MaxWidthY1(カウンタ))
@@ -78,6 +83,8 @@ Partial Public Class insatu
             スパン5 = Fix(MaxWidthY1(カウンタ) - _
                 (MaxWidthY1(カウンタ) - MaxWidthY2(カウンタ)) / 4)
         End If
+        myPen.Dispose()
+        mySS.Dispose()
 
         If Checkカラー印刷.Checked = True Then
             myPen = New Pen(ColorTranslator.FromOle(RGB(105, 51, 0)))
@@ -124,6 +131,9 @@ Partial Public Class insatu
         'XC　用
         If MaxWidthX1(カウンタ) = MaxWidthX2(カウンタ) Then
             ' As with Y, equal X widths stop here and skip both tables.
+            myPen.Dispose()
+            mySS.Dispose()
+            myFont.Dispose()
             Exit Sub
         ElseIf MaxWidthX1(カウンタ) < MaxWidthX2(カウンタ) Then
             スパン4 = Fix((MaxWidthX2(カウンタ) - MaxWidthX1(カウンタ)) / 4 + MaxWidthX1(カウンタ))
@@ -135,6 +145,8 @@ Partial Public Class insatu
             スパン5 = Fix(MaxWidthX1(カウンタ) - _
                 (MaxWidthX1(カウンタ) - MaxWidthX2(カウンタ)) / 4)
         End If
+        myPen.Dispose()
+        mySS.Dispose()
 
         If Checkカラー印刷.Checked = True Then
             myPen = New Pen(ColorTranslator.FromOle(RGB(105, 51, 0)))
@@ -171,6 +183,7 @@ Partial Public Class insatu
         g.ScaleTransform(1.0!, -1.0!) '文字反転
 
         'グラフの印刷
+        myPen.Dispose()
         myPen = New Pen(Brushes.Black)
         myPen.Width = 20
 
@@ -186,6 +199,8 @@ Partial Public Class insatu
         g.DrawLine(myPen, -3800, (MyData(1) - 1000), -3800, (MyData(1) - 3400))
         g.DrawLine(myPen, -300, (MyData(1) - 1000), -300, (MyData(1) - 3400))
 
+        mySS.Dispose()
+        myFont.Dispose()
         mySS = New SolidBrush(Color.Black)
         ' The table text is 1000, or Fix(1000 / 1.4) = 714 at the 1.4 scale.
         myFontSize = 1000
@@ -295,6 +310,9 @@ Partial Public Class insatu
         X座標 = 5000 - myStringSize.Width
         Y座標 = 中心X座標 + 3000 - myStringSize.Height / 2.0!
         g.DrawString(OutStr, myFont, mySS, X座標, Y座標)
+        myPen.Dispose()
+        mySS.Dispose()
+        myFont.Dispose()
 
     End Sub
 
