@@ -31,6 +31,7 @@ Partial Public Class insatu
                 ' Only rows with column 0 = 1, column 8 = bpn and column 9 = mInt are drawn, so
                 ' group 0 is drawn before group 1.
                 If ma.mh.JusokuData(i, 0) = 1 + 基準階 And ma.mh.JusokuData(i, 8) = bpn And ma.mh.JusokuData(i, 9) = 基準階 * 2 + mInt Then '2ペアのデータ(柱一本にxy2ペア)、階指定の時は、指定階以外は表示しない
+                    myPen.Dispose()
                     If Checkカラー印刷.Checked Then
                         myPen = New System.Drawing.Pen(Brushes.Red)
                     Else
