@@ -41,6 +41,7 @@ Partial Public Class insatu
         ' used to centre and right-align the title and warnings.
         g.PageUnit = GraphicsUnit.Millimeter
         fontSize = 12
+        fnt.Dispose()
         fnt = New Font(mh.InsatuFont, fontSize, FontStyle.Regular)
         ' A bpn other than 1 to 3 leaves btv unchanged, so the title is whatever btv held before.
         If bpn = 1 Then
@@ -86,6 +87,7 @@ Partial Public Class insatu
         ' ml.ΠЧ.
         If thickFlag = 1 Then
             fontSize = 6
+            fnt.Dispose()
             fnt = New Font(mh.InsatuFont, fontSize, FontStyle.Regular)
             btv = ml.ΠЧ
             sz = g.MeasureString(btv, fnt, 4000, sf)
@@ -97,6 +99,7 @@ Partial Public Class insatu
 
         If diffFlag = 1 Then
             fontSize = 6
+            fnt.Dispose()
             fnt = New Font(mh.InsatuFont, fontSize, FontStyle.Regular)
             btv = ml.ΠЧ
             sz = g.MeasureString(btv, fnt, 4000, sf)
@@ -116,6 +119,7 @@ Partial Public Class insatu
         End If
         ' Back to 9 pt for the grid and the tables below.
         fontSize = 9
+        fnt.Dispose()
         fnt = New Font(mh.InsatuFont, fontSize, FontStyle.Regular)
 
         linePen.Width = 0.2
@@ -379,7 +383,7 @@ Partial Public Class insatu
             tx = colX + 80 - sz.Width
             ty = bqx - sz.Height / 2
             g.DrawString(btv, fnt, Brushes.Black, tx, ty)
-            If maincad.Radio軸組工法.Checked = True Then
+            If maincad.Radio軸組工法.Checked = True And brm = 1 Then
                 bqx = bqx + 6
                 btv = ml.mnk
                 sz = g.MeasureString(btv, fnt, 1000, sf)
@@ -427,6 +431,7 @@ Partial Public Class insatu
         If maincad.Radio軸組工法.Checked = True And brm = 1 Then
             bqx = bqx + 6
             ' The symbol pen is recreated for each row: red for colour printing, black otherwise.
+            linePen.Dispose()
             If Checkカラー印刷.Checked = True Then
                 linePen = New System.Drawing.Pen(Brushes.Red)
             Else
@@ -444,6 +449,7 @@ Partial Public Class insatu
             ty = bqx - sz.Height / 2
             g.DrawString(btv, fnt, Brushes.Black, tx, ty)
             bqx = bqx + 6
+            linePen.Dispose()
             If Checkカラー印刷.Checked = True Then
                 linePen = New System.Drawing.Pen(Brushes.Red)
             Else
@@ -502,6 +508,7 @@ Partial Public Class insatu
                     End If
                 End If
             Next i
+            linePen.Dispose()
             linePen = New System.Drawing.Pen _
               (Brushes.Black)
             linePen.Width = 0.1
@@ -512,6 +519,7 @@ Partial Public Class insatu
             g.DrawLine(linePen, colX, bqx, colX + 70, bqx)
             bqx = bqx + 3
             fontSize = 9
+            fnt.Dispose()
             fnt = New Font(mh.InsatuFont, fontSize, FontStyle.Regular)
             btv = ml.ΠЯ
             sz = g.MeasureString(btv, fnt, 1000, sf)
@@ -777,6 +785,10 @@ Partial Public Class insatu
             g.DrawLine(linePen, ratioX + 123, bqy, ratioX + 123, bqx)
             g.DrawLine(linePen, ratioX + 153, bqy, ratioX + 153, bqx)
         End If
+        fnt.Dispose()
+        linePen.Dispose()
+        fillBrush.Dispose()
+        sf.Dispose()
 
 
     End Sub
