@@ -35,6 +35,7 @@ Partial Public Class insatu
 
 
         VFontH = CSng(12)
+        MojiPrint.Dispose()
         MojiPrint = New Font(InsatuFont, VFontH, FontStyle.Regular)
         'タイトル印刷
         If TyokaHasiraY = 2 Then
@@ -53,6 +54,7 @@ Partial Public Class insatu
         g.DrawString(Wkx1, MojiPrint, Brushes.Black, MojiX, MojiY)
 
         VFontH = CSng(9)
+        MojiPrint.Dispose()
         MojiPrint = New Font(InsatuFont, VFontH, FontStyle.Regular)
         P1.Width = 0.2
         'タイトルマージン表示
@@ -236,6 +238,9 @@ Partial Public Class insatu
             MojiY = YKositu - (MojiSize.Height / 2)
             g.DrawString(Wkx1, MojiPrint, Brushes.Black, MojiX, MojiY)
         End If
+        MojiPrint.Dispose()
+        P2.Dispose()
+        P1.Dispose()
     End Sub
 
 End Class
