@@ -59,6 +59,7 @@ Partial Public Class insatu
                 btv = btv & ml.Λө()
             End If
         End If
+        fnt.Dispose()
         fontSize = 8.0#
         fnt = New Font(mh.InsatuFont, fontSize, FontStyle.Regular)
         x = mh.PLeft
@@ -116,6 +117,7 @@ Partial Public Class insatu
 
     ' メインキャプション
 
+        fnt.Dispose()
         If bto = 1.4 Then
             fontSize = 72.0#
             fnt = New System.Drawing.Font(ml.Ό(), fontSize, FontStyle.Bold)
@@ -172,6 +174,7 @@ Partial Public Class insatu
             g.DrawString(btw, fnt, Brushes.Gray, x, y)
         End If
 
+        fnt.Dispose()
         fontSize = 10.5
         fnt = New System.Drawing.Font(mh.InsatuFont, fontSize, FontStyle.Regular)
 
@@ -225,6 +228,9 @@ Partial Public Class insatu
             End If
             g.DrawString(btv, fnt, Brushes.Black, x, y)
         End If
+        fnt.Dispose()
+        pen.Dispose()
+        brush.Dispose()
     End Sub
 
     ''' <summary>
