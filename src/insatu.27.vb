@@ -74,6 +74,7 @@ Partial Public Class insatu
             End Select
         End If
 
+        MyFont.Dispose()
         MyFontSize = 8
         MyFont = New Font(ma.mh.InsatuFont, MyFontSize, FontStyle.Regular)
 
@@ -129,6 +130,7 @@ Partial Public Class insatu
         End If
 
         If bto = 1.4 Then
+            MyFont.Dispose()
             MyFontSize = 72
             MyFont = New Font(ma.ml.Ό(), MyFontSize, FontStyle.Bold)
 
@@ -160,6 +162,7 @@ Partial Public Class insatu
             PointY = ma.mh.PTop + 240 - zz.Height / 2
             g.DrawString(btw, MyFont, Brushes.Gray, PointX, PointY)
         Else
+            MyFont.Dispose()
             MyFontSize = 72
             MyFont = New Font(ma.ml.Ό(), MyFontSize, FontStyle.Bold)
 
@@ -190,6 +193,7 @@ Partial Public Class insatu
         End If
 
 
+        MyFont.Dispose()
         MyFontSize = FontSizeL 'フォントサイズ
         MyFont = New Font(ma.mh.InsatuFont, MyFontSize, FontStyle.Regular)
 
@@ -256,6 +260,10 @@ Partial Public Class insatu
             End If
         End If
 
+        MyFont.Dispose()
+        sf.Dispose()
+        myBrush.Dispose()
+        myPen.Dispose()
         Return 'ユーザー定義関数から戻る
     End Sub
 
