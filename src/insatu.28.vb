@@ -117,6 +117,7 @@ Partial Class insatu
                                 yuka.Width = Int(Math.Abs(Val(mh.wxx1) - Val(mh.wxx2)))
                                 yuka.Height = Int(Math.Abs(Val(mh.wyy1) - Val(mh.wyy2)))
 
+                                wBrush.Dispose()
                                 wBrush = New SolidBrush(Color.White)        '塗りつぶしブラシのクリア
                                 ' The white fill covers anything drawn earlier in the same area.
                                 ' The passes run rectangles, four-corner, three-corner, then
@@ -132,6 +133,7 @@ Partial Class insatu
                                     ' does not test the grid-only flag, so it is still printed
                                     ' when the white fill is skipped.
                                     If mh.CadData(cnt1, 5) = ml.ҹ() And mh.BalPriChk = False Then '202234
+                                        wHb.Dispose()
                                         wHb = New System.Drawing.Drawing2D.HatchBrush(System.Drawing.Drawing2D.HatchStyle.ForwardDiagonal, Color.Black, Color.White)
                                         ' The hatch goes on after the white fill, so the fill does
                                         ' not erase it, and before the outline, so the outline
@@ -141,6 +143,7 @@ Partial Class insatu
                                     ' RGB packs red in the low byte: 51 + 204 × 65536 = 13369395.
                                     ' FromOle reads it back the same way, giving red 51, green 0,
                                     ' blue 204.
+                                    wBrush.Dispose() : wPen.Dispose()
                                     wBrush = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
                                     wPen = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
                                     ' The pen width is in the same world units as the coordinates
@@ -151,9 +154,11 @@ Partial Class insatu
                                     g.DrawRectangle(wPen, yuka)            'お絵描き
                                 Else
                                     If mh.CadData(cnt1, 5) = ml.ҹ() And mh.BalPriChk = False Then
+                                        wHb.Dispose()
                                         wHb = New System.Drawing.Drawing2D.HatchBrush(System.Drawing.Drawing2D.HatchStyle.ForwardDiagonal, Color.Black, Color.White)
                                         g.FillRectangle(wHb, yuka)
                                     End If
+                                    wBrush.Dispose() : wPen.Dispose()
                                     wBrush = New SolidBrush(Color.Black)
                                     wPen = New Pen(Brushes.Black)
                                     wPen.Width = 20.0F
@@ -224,6 +229,7 @@ Partial Class insatu
                             Next ys1
                             ' The fill is always white; only the outline colour depends on colour
                             ' printing.
+                            wBrush.Dispose() : wPen.Dispose()
                             If Checkカラー印刷.Checked Then
                                 wBrush = New SolidBrush(Color.White)
                                 wPen = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
@@ -309,6 +315,7 @@ Partial Class insatu
                                 y1(ys1) = Int(Val(bsm(ys1)))
                             Next ys1
 
+                            wBrush.Dispose() : wPen.Dispose()
                             If Checkカラー印刷.Checked Then
                                 wBrush = New SolidBrush(Color.White)
                                 wPen = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
@@ -929,6 +936,7 @@ Partial Class insatu
                         wパス2(29) = New System.Drawing.Point(d(30, 1), d(30, 2))
                         aryPoint = wパス2   'wパスをaryPoint（ポイントの配列へ代入）
                     End If
+                    wBrush.Dispose() : wPen.Dispose()
                     If Checkカラー印刷.Checked Then
                         wBrush = New SolidBrush(Color.White)        '塗りつぶしブラシのクリア
                         wPen = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
@@ -950,6 +958,7 @@ Partial Class insatu
 NextYuka:
             Next dd1
         End If
+        wPen.Dispose() : wBrush.Dispose() : wHb.Dispose()
     End Sub
 
 End Class
