@@ -74,6 +74,7 @@ Partial Public Class insatu
             End If
         End If
 
+        aaa.Dispose()
         bb = 8
         aaa = New System.Drawing.Font(mh.InsatuFont, bb, FontStyle.Regular)
         xx = mh.PLeft
@@ -131,6 +132,7 @@ Partial Public Class insatu
         ' The watermark is drawn five times, centred on x = 205 or 105 and spaced 50 mm apart,
         ' from 40 to 240 mm below the top margin.
         If 表 = 1.4 Then
+            aaa.Dispose()
             bb = 72
             aaa = New System.Drawing.Font(ml.Ό, bb, FontStyle.Bold)
             btw = ml.sng
@@ -160,6 +162,7 @@ Partial Public Class insatu
 
         Else
 
+            aaa.Dispose()
             bb = 72
             aaa = New System.Drawing.Font(ml.Ό, bb, FontStyle.Bold)
             btw = ml.nsq
@@ -189,6 +192,7 @@ Partial Public Class insatu
             aa.DrawString(btw, aaa, Brushes.Gray, xx, yy)
         End If
 
+        aaa.Dispose()
         bb = 10.5
         aaa = New System.Drawing.Font(mh.InsatuFont, bb, FontStyle.Regular)
         If Checkページ印刷.Checked = True Then
@@ -238,5 +242,9 @@ Partial Public Class insatu
                 aa.DrawString(strstamp, aaa, Brushes.Black, xx, yy)
             End If
         End If
+        aaa.Dispose()
+        ff.Dispose()
+        gg.Dispose()
+        ii.Dispose()
     End Sub
 End Class
