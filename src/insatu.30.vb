@@ -59,6 +59,7 @@ Partial Public Class insatu
         End If
 
         sz = 8
+        myFont.Dispose()
         myFont = New System.Drawing.Font(mh.InsatuFont, sz, System.Drawing.FontStyle.Regular)
 
         xp = mh.PLeft
@@ -119,6 +120,7 @@ Partial Public Class insatu
         ' run 50 mm apart; with PTop 11 their centres fall at 51, 101, 151, 201 and 251 mm.
         If bto = 1.4 Then
             sz = 72
+            myFont.Dispose()
             myFont = New System.Drawing.Font(ml.Ό, sz, System.Drawing.FontStyle.Bold)
 
 
@@ -151,6 +153,7 @@ Partial Public Class insatu
 
         Else
             sz = 72
+            myFont.Dispose()
             myFont = New System.Drawing.Font(ml.Ό, sz, System.Drawing.FontStyle.Bold)
 
             btw = ml.nsq()
@@ -180,6 +183,9 @@ Partial Public Class insatu
             g.DrawString(btw, myFont, Brushes.Gray, xp, yp)
 
         End If
+        myFont.Dispose()
+        myPen.Dispose()
+        mySolidBrush.Dispose()
     End Sub
 
 End Class
