@@ -44,9 +44,8 @@ Partial Public Class insatu
             cp8 = New Font(ml.nri, sigh, FontStyle.Regular)
         End If
 
-        ' With no lines, the method returns here, so the numbered diagonal lines are not printed
-        ' either.
-        If mh.LineCount = 0 Then Exit Sub
+        ' With neither wall lines nor diagonal lines, the method returns here.
+        If mh.LineCount = 0 AndAlso mh.NanameSinCount = 0 Then Exit Sub
 
 
         '壁をレイヤーごとの色にする
@@ -125,14 +124,14 @@ Partial Public Class insatu
                     If mh.CadData(ix, 1) = mh.CadData(ix, 3) Then
 
                         r.X = Int(Val(mh.CadData(ix, 1))) - 75
-                        r.Y = Int(Val(mh.CadData(ix, 2)))
+                        r.Y = Int(Math.Min(Val(mh.CadData(ix, 2)), Val(mh.CadData(ix, 4))))
                         r.Width = 150
                         r.Height = Int(Math.Abs(Val(mh.CadData(ix, 2)) - Val(mh.CadData(ix, 4))))
                         aa.DrawRectangle(pn, r)
 
                     ElseIf mh.CadData(ix, 2) = mh.CadData(ix, 4) Then
 
-                        r.X = Int(Val(mh.CadData(ix, 1)))
+                        r.X = Int(Math.Min(Val(mh.CadData(ix, 1)), Val(mh.CadData(ix, 3))))
                         r.Y = Int(Val(mh.CadData(ix, 2))) - 75
                         r.Width = Int(Math.Abs(Val(mh.CadData(ix, 1)) - Val(mh.CadData(ix, 3))))
                         r.Height = 150
