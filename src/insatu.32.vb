@@ -35,6 +35,7 @@ Partial Public Class insatu
         ' Label size for this section. With brh = 1 it is 300, or Fix(214.29) = 214 when bto is
         ' 1.4.
         sa = 600 / (1 + brh)
+        fnt.Dispose()
         If bto = 1.4 Then
             sa = Fix(sa / 1.4)
         End If
@@ -1034,6 +1035,7 @@ Partial Public Class insatu
 
         ' Legend size. With brh = 1 it is 450, or Fix(321.43) = 321 when bto is 1.4.
         sa = 900 / (1 + brh)
+        fnt.Dispose()
 
         If bto = 1.4 Then
             sa = Fix(sa / 1.4)
@@ -1325,6 +1327,7 @@ c_2:
         ' The font is rebuilt at legend size because the bta path jumps here with the 600-based
         ' size still in fnt.
         sa = 900 / (1 + brh)
+        fnt.Dispose()
 
         If bto = 1.4 Then
             sa = Fix(sa / 1.4)
@@ -1339,6 +1342,7 @@ c_2:
 
         ' bph = 2 ends the method before the grey circle entry.
         If bph = 2 Then
+            fnt.Dispose()
             Exit Sub
         End If
 
@@ -1376,6 +1380,7 @@ c_2:
             g.ScaleTransform(1, -1)
 
         End If
+        fnt.Dispose()
     End Sub
 
 
