@@ -20,9 +20,11 @@ Partial Public Class insatu
         Dim rect As Rectangle
 
         ' With no lines there is nothing to draw, so the graphics are left untouched.
-        If mh.LineCount = 0 Then Exit Sub
+        If mh.LineCount = 0 Then drawPen.Dispose() : fillBrush.Dispose() : Exit Sub
    
         ' Grey is used for every lower-floor shape drawn before the pen is replaced.
+        drawPen.Dispose()
+        fillBrush.Dispose()
         drawPen = New Pen(ColorTranslator.FromOle(RGB(100, 100, 100)))
         fillBrush = New SolidBrush(ColorTranslator.FromOle(RGB(100, 100, 100)))
 
@@ -31,6 +33,7 @@ Partial Public Class insatu
             ' the next loop is 150 wide, so the white stroke stays inside it.
             For i = 1 To mh.LineCount
                 If mh.CadData(i, 8) = bpn - 1 And mh.CadData(i, 0) = 4 Then
+                    drawPen.Dispose()
                     drawPen = New Pen(Brushes.White)
                     drawPen.Width = 20
                     For n = 1 To 4
@@ -45,19 +48,20 @@ Partial Public Class insatu
         For i = 1 To mh.LineCount
             If mh.CadData(i, 8) = bpn - 1 And mh.CadData(i, 0) = 4 Then
                 If maincad.Radio枠組壁工法.Checked Then
-                    drawPen.Width = 40
+                    drawPen.Dispose()
                     drawPen = New Pen(ColorTranslator.FromOle(RGB(100, 100, 100)))
+                    drawPen.Width = 40
 
                     ' The Else branch is reached only when neither coordinate pair is equal, so a
                     ' wall whose two ends coincide never reaches the division by its length.
                     If mh.CadData(i, 1) = mh.CadData(i, 3) Then
                         rect.X = Val(mh.CadData(i, 1)) - 75
-                        rect.Y = Val(mh.CadData(i, 2))
+                        rect.Y = Math.Min(Val(mh.CadData(i, 2)), Val(mh.CadData(i, 4)))
                         rect.Width = 150
                         rect.Height = Int(Math.Abs(Val(mh.CadData(i, 2)) - Val(mh.CadData(i, 4))))
                         g.DrawRectangle(drawPen, rect)
                     ElseIf mh.CadData(i, 2) = mh.CadData(i, 4) Then
-                        rect.X = Val(mh.CadData(i, 1))
+                        rect.X = Math.Min(Val(mh.CadData(i, 1)), Val(mh.CadData(i, 3)))
                         rect.Y = Val(mh.CadData(i, 2)) - 75
                         rect.Width = Int(Math.Abs(Val(mh.CadData(i, 1)) - Val(mh.CadData(i, 3))))
                         rect.Height = 150
@@ -175,6 +179,7 @@ Partial Public Class insatu
                 ' This floor's walls are whitened along their centre line before being drawn in
                 ' colour over the grey layer.
                 If mh.CadData(i, 8) = bpn And mh.CadData(i, 0) = 4 Then
+                    drawPen.Dispose()
                     drawPen = New Pen(Brushes.White)
                     drawPen.Width = 20
                     For n = 1 To 4
@@ -221,6 +226,7 @@ Partial Public Class insatu
                     mh.TyokkaKabeHantei()       ''壁かどうか判断
                 End If
 
+                drawPen.Dispose()
                 ' A result of 0 means the check did not pass.
                 If mh.TyokkaZahyo(0) = 0 Then
                     drawPen = New Pen(Brushes.Red)
@@ -233,12 +239,12 @@ Partial Public Class insatu
 
                     If mh.CadData(i, 1) = mh.CadData(i, 3) Then
                         rect.X = Val(mh.CadData(i, 1)) - 75
-                        rect.Y = Val(mh.CadData(i, 2))
+                        rect.Y = Math.Min(Val(mh.CadData(i, 2)), Val(mh.CadData(i, 4)))
                         rect.Width = 150
                         rect.Height = Int(Math.Abs(Val(mh.CadData(i, 2)) - Val(mh.CadData(i, 4))))
                         g.DrawRectangle(drawPen, rect)
                     ElseIf mh.CadData(i, 2) = mh.CadData(i, 4) Then
-                        rect.X = Val(mh.CadData(i, 1))
+                        rect.X = Math.Min(Val(mh.CadData(i, 1)), Val(mh.CadData(i, 3)))
                         rect.Y = Val(mh.CadData(i, 2)) - 75
                         rect.Width = Int(Math.Abs(Val(mh.CadData(i, 1)) - Val(mh.CadData(i, 3))))
                         rect.Height = 150
@@ -285,6 +291,7 @@ Partial Public Class insatu
                     mh.TyokkaZahyo(4) = 0
 
                     mh.TyokkaHasiraHantei()       ''柱判断
+                    fillBrush.Dispose()
                     If mh.TyokkaZahyo(0) = 0 Then
                         fillBrush = New SolidBrush(Color.Red)
                     Else
@@ -306,6 +313,7 @@ Partial Public Class insatu
                     mh.TyokkaZahyo(4) = 0
 
                     mh.TyokkaHasiraHantei()       ''柱判断
+                    fillBrush.Dispose()
                     If mh.TyokkaZahyo(0) = 0 Then
                         fillBrush = New SolidBrush(Color.Red)
                     Else
@@ -321,5 +329,7 @@ Partial Public Class insatu
                 End If
             Next i
         End If
+        drawPen.Dispose()
+        fillBrush.Dispose()
     End Sub
 End Class
