@@ -86,6 +86,7 @@ Partial Public Class insatu
         End If
 
         fontheght = 8
+        AFont.Dispose()
         AFont = New System.Drawing.Font(ma.mh.InsatuFont, fontheght, FontStyle.Regular)
         moji_left = ma.mh.PLeft
         ' insatuScale 1.4 picks the wider layout, where the header lines sit 5 mm lower than in
@@ -145,6 +146,7 @@ Partial Public Class insatu
         End If
 
         Dim strSize As SizeF
+        AFont.Dispose()
 
         If insatuScale = 1.4 Then
             fontheght = 72
@@ -208,6 +210,7 @@ Partial Public Class insatu
         End If
 
         fontheght = 10.5
+        AFont.Dispose()
         AFont = New System.Drawing.Font(ma.mh.InsatuFont, fontheght, FontStyle.Regular)
 
         If Checkページ印刷.Checked = True Then
@@ -261,6 +264,10 @@ Partial Public Class insatu
                 g.DrawString(lineText, AFont, Brushes.Black, PoteisizeX, PoteisizeY)
             End If
         End If
+
+        AFont.Dispose()
+        Pen1.Dispose()
+        FontBrush.Dispose()
 
     End Sub
 
