@@ -82,6 +82,7 @@ Partial Public Class insatu
         End If
 
         '日付
+        prFont.Dispose()
         fontSize = 8
         prFont = New Font(ma.mh.InsatuFont, fontSize, FontStyle.Regular)
         x = ma.mh.PLeft
@@ -139,6 +140,7 @@ Partial Public Class insatu
 
         '社名
         If bto = 1.4 Then
+            prFont.Dispose()
             fontSize = 72
             prFont = New Font(ma.ml.Ό(), fontSize, FontStyle.Bold)
             btw = ma.ml.sng()
@@ -169,6 +171,7 @@ Partial Public Class insatu
             y = ma.mh.PTop + 240 - textSize.Height / 2
             g.DrawString(btw, prFont, Brushes.Gray, x, y)
         Else
+            prFont.Dispose()
             fontSize = 72
             prFont = New Font(ma.ml.Ό(), fontSize, FontStyle.Bold)
             btw = ma.ml.nsq()
@@ -196,6 +199,7 @@ Partial Public Class insatu
             g.DrawString(btw, prFont, Brushes.Gray, x, y)
         End If
 
+        prFont.Dispose()
         fontSize = 10.5
         prFont = New Font(ma.mh.InsatuFont, fontSize, FontStyle.Regular)
 
@@ -252,5 +256,9 @@ Partial Public Class insatu
             End If
         End If
 
+        prFont.Dispose()
+        sf.Dispose()
+        br.Dispose()
+        pn.Dispose()
     End Sub
 End Class
