@@ -23,6 +23,7 @@ Partial Public Class insatu
         Dim zahyo(4) As Single
 
         myFontSize = 12
+        myFont.Dispose()
         myFont = New Drawing.Font(mh.InsatuFont, myFontSize, Drawing.FontStyle.Regular)
         btv = ml.ΜЅ
         ' Measured before any transform, so the size is in page units like PLeft.
@@ -52,11 +53,13 @@ Partial Public Class insatu
         teihenRect.Y = -200
         teihenRect.Width = 17000
         teihenRect.Height = 200
+        myBrush.Dispose()
         myBrush = New Drawing.SolidBrush(Drawing.Color.Black)
         gr.FillRectangle(myBrush, teihenRect)
 
         ' Under the 1/100 scale, a 900-unit font prints at the size of a 9-point font.
         myFontSize = 900
+        myFont.Dispose()
         ' Large fonts are picked by comparing mh.InsatuFont with ml.Ό. Every later font switch
         ' repeats the same test.
         If mh.InsatuFont = ml.Ό Then
@@ -256,6 +259,7 @@ Partial Public Class insatu
 
         '文字
         myFontSize = 1000
+        myFont.Dispose()
         If mh.InsatuFont = ml.Ό Then
             myFont = New Drawing.Font(ml.kty, myFontSize, Drawing.FontStyle.Regular)
         Else
@@ -282,6 +286,7 @@ Partial Public Class insatu
         gr.DrawString(btv, myFont, myBrush, MojiWidth, MojiHeight)
 
         myFontSize = 600
+        myFont.Dispose()
         If mh.InsatuFont = ml.Ό Then
             myFont = New Drawing.Font(ml.kty, myFontSize, Drawing.FontStyle.Regular)
         Else
@@ -512,6 +517,7 @@ Partial Public Class insatu
 
             '文字
             myFontSize = 1000
+            myFont.Dispose()
             If mh.InsatuFont = ml.Ό Then
                 myFont = New Drawing.Font(ml.kty, myFontSize, Drawing.FontStyle.Regular)
             Else
@@ -529,6 +535,7 @@ Partial Public Class insatu
             gr.DrawString(btv, myFont, myBrush, MojiWidth, MojiHeight)
 
             myFontSize = 600
+            myFont.Dispose()
             If mh.InsatuFont = ml.Ό Then
                 myFont = New Drawing.Font(ml.kty, myFontSize, Drawing.FontStyle.Regular)
             Else
@@ -643,7 +650,7 @@ Partial Public Class insatu
 
                 '外付外壁寸縦線
                 zahyo(1) = 3000
-                zahyo(2) = CSng(Int(mh.KakuSunpo(0, 0)))
+                zahyo(2) = CSng(Int(mh.KakuSunpo(0, 0) + mh.KakuSunpo(1, 0) + mh.KakuSunpo(2, 0)))
                 zahyo(3) = 3000
                 zahyo(4) = CSng(Int(mh.KakuSunpo(0, 0) + mh.KakuSunpo(1, 0) + mh.KakuSunpo(2, 0) + 1350))
                 gr.DrawLine(Pen, zahyo(1), zahyo(2), zahyo(3), zahyo(4))
@@ -738,6 +745,7 @@ Partial Public Class insatu
 
                 '文字
                 myFontSize = 1000
+                myFont.Dispose()
                 If mh.InsatuFont = ml.Ό Then
                     myFont = New Drawing.Font(ml.kty, myFontSize, Drawing.FontStyle.Regular)
                 Else
@@ -753,6 +761,7 @@ Partial Public Class insatu
                 gr.DrawString(btv, myFont, myBrush, MojiWidth, MojiHeight)
 
                 myFontSize = 600
+                myFont.Dispose()
                 If mh.InsatuFont = ml.Ό Then
                     myFont = New Drawing.Font(ml.kty, myFontSize, Drawing.FontStyle.Regular)
                 Else
@@ -812,6 +821,10 @@ Partial Public Class insatu
         ' existing ones, undoing the translation first would leave it scaled by 1/100 and not
         ' cancel it.
         gr.TranslateTransform(-bps / 2 + 20, -bpt / 2 - 50)
+
+        Pen.Dispose()
+        myBrush.Dispose()
+        myFont.Dispose()
 
         System.Threading.Thread.Sleep(100) '減速
         Application.DoEvents()
