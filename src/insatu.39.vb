@@ -263,13 +263,14 @@ Partial Public Class insatu
                         ' Only colour indexes 1 to 6 set a colour; any other index keeps the
                         ' previous entity's pen and brush, or the frame's orange pen and red brush
                         ' for the first entity.
-                        If (mh.DxfDataX(ii, 5) = 1) Then p = New Pen(Brushes.Blue) : myBrush = New SolidBrush(Color.Blue)
-                        If (mh.DxfDataX(ii, 5) = 2) Then p = New Pen(Brushes.Green) : myBrush = New SolidBrush(Color.Green)
-                        If (mh.DxfDataX(ii, 5) = 3) Then p = New Pen(Brushes.Cyan) : myBrush = New SolidBrush(Color.Cyan)
-                        If (mh.DxfDataX(ii, 5) = 4) Then p = New Pen(Brushes.Red) : myBrush = New SolidBrush(Color.Red)
-                        If (mh.DxfDataX(ii, 5) = 5) Then p = New Pen(Brushes.Magenta) : myBrush = New SolidBrush(Color.Magenta)
-                        If (mh.DxfDataX(ii, 5) = 6) Then p = New Pen(Brushes.Yellow) : myBrush = New SolidBrush(Color.Yellow)
+                        If (mh.DxfDataX(ii, 5) = 1) Then p.Dispose() : myBrush.Dispose() : p = New Pen(Brushes.Blue) : myBrush = New SolidBrush(Color.Blue)
+                        If (mh.DxfDataX(ii, 5) = 2) Then p.Dispose() : myBrush.Dispose() : p = New Pen(Brushes.Green) : myBrush = New SolidBrush(Color.Green)
+                        If (mh.DxfDataX(ii, 5) = 3) Then p.Dispose() : myBrush.Dispose() : p = New Pen(Brushes.Cyan) : myBrush = New SolidBrush(Color.Cyan)
+                        If (mh.DxfDataX(ii, 5) = 4) Then p.Dispose() : myBrush.Dispose() : p = New Pen(Brushes.Red) : myBrush = New SolidBrush(Color.Red)
+                        If (mh.DxfDataX(ii, 5) = 5) Then p.Dispose() : myBrush.Dispose() : p = New Pen(Brushes.Magenta) : myBrush = New SolidBrush(Color.Magenta)
+                        If (mh.DxfDataX(ii, 5) = 6) Then p.Dispose() : myBrush.Dispose() : p = New Pen(Brushes.Yellow) : myBrush = New SolidBrush(Color.Yellow)
                     Else
+                        p.Dispose() : myBrush.Dispose()
                         p = New Pen(Brushes.Black) : myBrush = New SolidBrush(Color.Black)
                     End If
                     s = ""
@@ -305,6 +306,7 @@ Partial Public Class insatu
                         ' to put the bottom of the text on the drawing y.
                         g.ScaleTransform(1, -1)
                         fontsz = mh.DxfDataX(ii, 3) * 3
+                        f.Dispose()
                         If (mh.InsatuFont = ml.フリー枠全般) Then
                             f = New Font(ml.フリー枠明朝, fontsz, FontStyle.Regular)
                         Else
@@ -323,13 +325,14 @@ Partial Public Class insatu
                 ' Same drawing rules as the X elevation, applied to the Y data.
                 For ii = 1 To mh.DxfDataYcount
                     If (Checkカラー印刷.Checked = True) Then
-                        If (mh.DxfDataY(ii, 5) = 1) Then p = New Pen(Brushes.Blue) : myBrush = New SolidBrush(Color.Blue)
-                        If (mh.DxfDataY(ii, 5) = 2) Then p = New Pen(Brushes.Green) : myBrush = New SolidBrush(Color.Green)
-                        If (mh.DxfDataY(ii, 5) = 3) Then p = New Pen(Brushes.Cyan) : myBrush = New SolidBrush(Color.Cyan)
-                        If (mh.DxfDataY(ii, 5) = 4) Then p = New Pen(Brushes.Red) : myBrush = New SolidBrush(Color.Red)
-                        If (mh.DxfDataY(ii, 5) = 5) Then p = New Pen(Brushes.Magenta) : myBrush = New SolidBrush(Color.Magenta)
-                        If (mh.DxfDataY(ii, 5) = 6) Then p = New Pen(Brushes.Yellow) : myBrush = New SolidBrush(Color.Yellow)
+                        If (mh.DxfDataY(ii, 5) = 1) Then p.Dispose() : myBrush.Dispose() : p = New Pen(Brushes.Blue) : myBrush = New SolidBrush(Color.Blue)
+                        If (mh.DxfDataY(ii, 5) = 2) Then p.Dispose() : myBrush.Dispose() : p = New Pen(Brushes.Green) : myBrush = New SolidBrush(Color.Green)
+                        If (mh.DxfDataY(ii, 5) = 3) Then p.Dispose() : myBrush.Dispose() : p = New Pen(Brushes.Cyan) : myBrush = New SolidBrush(Color.Cyan)
+                        If (mh.DxfDataY(ii, 5) = 4) Then p.Dispose() : myBrush.Dispose() : p = New Pen(Brushes.Red) : myBrush = New SolidBrush(Color.Red)
+                        If (mh.DxfDataY(ii, 5) = 5) Then p.Dispose() : myBrush.Dispose() : p = New Pen(Brushes.Magenta) : myBrush = New SolidBrush(Color.Magenta)
+                        If (mh.DxfDataY(ii, 5) = 6) Then p.Dispose() : myBrush.Dispose() : p = New Pen(Brushes.Yellow) : myBrush = New SolidBrush(Color.Yellow)
                     Else
+                        p.Dispose() : myBrush.Dispose()
                         p = New Pen(Brushes.Black) : myBrush = New SolidBrush(Color.Black)
                     End If
                     s = ""
@@ -353,6 +356,7 @@ Partial Public Class insatu
                     ElseIf (mh.DxfDataY(ii, 0) = 3) Then
                         g.ScaleTransform(1, -1)
                         fontsz = mh.DxfDataY(ii, 3) * 3
+                        f.Dispose()
                         If (mh.InsatuFont = ml.フリー枠全般) Then
                             f = New Font(ml.フリー枠明朝, fontsz, FontStyle.Regular)
                         Else
