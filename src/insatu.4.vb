@@ -140,6 +140,7 @@ lpc:
 lpd:
 
         fontSize = 12
+        fnt.Dispose()
         fnt = New Font(mh.InsatuFont, fontSize, FontStyle.Regular)
 
         btv = ml.lot()
@@ -150,6 +151,7 @@ lpd:
         gr.DrawString(btv, fnt, Brushes.Black, x, y)
 
         fontSize = 8
+        fnt.Dispose()
         fnt = New Font(mh.InsatuFont, fontSize, FontStyle.Regular)
 
         pen.Width = 0.1
@@ -261,6 +263,7 @@ jmp1:
 
 
             fontSize = 8
+            fnt.Dispose()
             fnt = New Font(mh.InsatuFont, fontSize, FontStyle.Regular)
             '2007.10.15　[0]を　KabeSiyoDB(n,0)へ変更
             btv = Format(mh.KabeSiyoDB(dbIndex, 0), ml.kfa())
@@ -399,10 +402,15 @@ lpf:
 
         gr.DrawLine(pen, mh.PLeft + 145, bqy, mh.PLeft + 145, bqx)
 
+        fnt.Dispose()
+        pen.Dispose()
+        brush.Dispose()
+        sf.Dispose()
         Exit Sub
 ' The 72-point notice is centred near x 105 and y PTop + 140 on top of any partial table.
 lll:
         fontSize = 72
+        fnt.Dispose()
         fnt = New Font(ml.Ό(), fontSize, FontStyle.Bold)
 
         btv = ml.nxn
@@ -410,6 +418,10 @@ lll:
         x = 100 + 5 - sz.Width / 2
         y = (mh.PTop + 140) - (sz.Height / 2)
         gr.DrawString(btv, fnt, Brushes.Gray, x, y)
+        fnt.Dispose()
+        pen.Dispose()
+        brush.Dispose()
+        sf.Dispose()
     End Sub
 
 End Class
