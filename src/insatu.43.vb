@@ -126,6 +126,7 @@ Partial Public Class insatu
         '
         ' +++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
         my_point = 12.0F
+        myFont.Dispose()
         myFont = New System.Drawing.Font(ma.mh.InsatuFont, my_point, FontStyle.Regular)
         textSize = g.MeasureString(btv, myFont, 4000, strFormat)
         ' Centres the title across 170 page units. For example, a width of 50 gives PLeft + 60.
@@ -140,6 +141,7 @@ Partial Public Class insatu
         '
         ' +++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
         my_point = 6.0F
+        myFont.Dispose()
         myFont = New System.Drawing.Font(ma.mh.InsatuFont, my_point, FontStyle.Regular)
         '
         If bol Then
@@ -236,6 +238,7 @@ Skip_Name:
         lineVal(1) = bqk
         lineVal(2) = 2000
         lineVal(3) = 7500
+        p11.Dispose()
 
         If Checkカラー印刷.Checked Then
             p11 = New Pen(Brushes.Orange)
@@ -254,6 +257,7 @@ Skip_Name:
         g.DrawLine(p11, 0, -lineVal(2), 0, lineVal(3))
         g.DrawLine(p11, -lineVal(1), 0, lineVal(1), 0)
 
+        p11.Dispose()
         p11 = New Pen(Brushes.Black)
         p11.Width = 5
         p11.DashStyle = Drawing2D.DashStyle.Dot
@@ -269,12 +273,14 @@ Skip_Name:
         g.ScaleTransform(1.0F, -1.0F)
         ' The font size is in model units, so it scales along with the frame.
         my_point = 1000
+        myFont.Dispose()
         If ma.mh.InsatuFont = ma.ml.Ό() Then
             myFont = New System.Drawing.Font(ma.ml.kty(), my_point, FontStyle.Regular)
         Else
             myFont = New System.Drawing.Font(ma.ml.nri(), my_point, FontStyle.Regular)
         End If
 
+        mySolidBrush.Dispose()
         If Checkカラー印刷.Checked Then
             mySolidBrush = New SolidBrush(Color.Red)
         Else
@@ -302,6 +308,7 @@ Skip_Name:
         g.DrawString(btv, myFont, mySolidBrush, ef, et)
         '
         ' - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - -
+        mySolidBrush.Dispose()
         mySolidBrush = New SolidBrush(Color.Black)
         btv = ma.ml.oui()
         textSize = g.MeasureString(btv, myFont, 2000, strFormat)
@@ -332,8 +339,10 @@ Skip_Name:
         '
         ' - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - -
         g.ScaleTransform(1.0F, -1.0F)
+        mySolidBrush.Dispose()
         mySolidBrush = New SolidBrush(Color.Black)
         my_point = 800
+        myFont.Dispose()
         If ma.mh.InsatuFont = ma.ml.Ό() Then
             myFont = New System.Drawing.Font(ma.ml.kty(), my_point, FontStyle.Regular)
         Else
@@ -368,6 +377,7 @@ Skip_Name:
                 g.ScaleTransform(1.0F, -1.0F)
 
                 If Checkグリッド印刷.Checked Then
+                    p11.Dispose()
                     p11 = New Pen(Brushes.Black)
                     p11.DashStyle = Drawing2D.DashStyle.Dot
                     p11.Width = 5
@@ -385,6 +395,9 @@ Skip_Name:
 
             gridNo = gridNo + 1
         Loop Until gridNo > 100
+        p11.Dispose()
+        mySolidBrush.Dispose()
+        myFont.Dispose()
     End Sub
     '
 
