@@ -59,6 +59,7 @@ Partial Public Class insatu
         End If
 
         S = 8
+        fnt.Dispose()
         fnt = New Font(ma.mh.InsatuFont, S, FontStyle.Regular)
 
         S1 = ma.mh.PLeft
@@ -111,6 +112,7 @@ Partial Public Class insatu
         End If
         If bto = 1.4 Then
             S = 72
+            fnt.Dispose()
             fnt = New Font(ma.ml.Ό(), S, FontStyle.Bold)
             btw = ma.ml.sng()
             ' A width of 5000 keeps the watermark on one line.
@@ -136,6 +138,7 @@ Partial Public Class insatu
             g.DrawString(btw, fnt, Brushes.Gray, S1, S2)
         Else
             S = 72
+            fnt.Dispose()
             fnt = New Font(ma.ml.Ό(), S, FontStyle.Bold)
 
             btw = ma.ml.nsq()
@@ -159,6 +162,7 @@ Partial Public Class insatu
             g.DrawString(btw, fnt, Brushes.Gray, S1, S2)
         End If
         S = 10.5
+        fnt.Dispose()
         fnt = New Font(ma.mh.InsatuFont, S, FontStyle.Regular)
         If Checkページ印刷.Checked = True Then
             If bpj = 31 And Check平面図.Checked = True And bth(1) > 0 And bth(1) > btg Then
@@ -209,6 +213,10 @@ Partial Public Class insatu
                 g.DrawString(btv, fnt, Brushes.Black, S1, S2)
             End If
         End If
+        fnt.Dispose()
+        sf.Dispose()
+        p1.Dispose()
+        MyBrush.Dispose()
 
     End Sub
 
