@@ -37,6 +37,7 @@ Partial Public Class insatu
         End If
         btv = ma.ml.sqh & ma.mh.NTori & ma.ml.sqi
         fntSize = 12
+        fnt.Dispose()
         fnt = New Font(ma.mh.InsatuFont, fntSize, FontStyle.Regular)
         sz = grp.MeasureString(btv, fnt, 4000, sf)
         ' Centres the title across a width of 170.
@@ -112,6 +113,7 @@ Partial Public Class insatu
         '外枠
         pos(1) = bqk : pos(2) = 2000 : pos(3) = 7500
 
+        pn.Dispose()
         If Checkカラー印刷.Checked Then
             pn = New Pen(Brushes.Orange)
         Else
@@ -131,6 +133,7 @@ Partial Public Class insatu
         pn.DashStyle = Drawing2D.DashStyle.DashDot
         grp.DrawLine(pn, 0, -pos(2), 0, pos(3))
         grp.DrawLine(pn, -pos(1), 0, pos(1), 0)
+        pn.Dispose()
         pn = New Pen(Brushes.Black)
         pn.Width = 5
         pn.DashStyle = Drawing2D.DashStyle.Dot
@@ -145,12 +148,14 @@ Partial Public Class insatu
         grp.ScaleTransform(1, -1)  '倍率設定  
 
         fntSize = 1000
+        fnt.Dispose()
         If ma.mh.InsatuFont = ma.ml.Ό Then
             fnt = New Font(ma.ml.kty, fntSize, FontStyle.Regular)
         Else
             fnt = New Font(ma.ml.nri, fntSize, FontStyle.Regular)
         End If
 
+        brs.Dispose()
         If Checkカラー印刷.Checked Then
             brs = New SolidBrush(Color.Red)
         Else
@@ -174,6 +179,7 @@ Partial Public Class insatu
         ty = -sz.Height / 2
         grp.DrawString(btv, fnt, brs, tx, ty)
 
+        brs.Dispose()
         brs = New SolidBrush(Color.Black)
 
         btv = ma.ml.oui   '"表　　面"
@@ -207,8 +213,10 @@ Partial Public Class insatu
         ' lines are drawn mirrored.
         grp.ScaleTransform(1, -1)  '倍率設定  
 
+        brs.Dispose()
         brs = New SolidBrush(Color.Black)
         fntSize = 800
+        fnt.Dispose()
         If ma.mh.InsatuFont = ma.ml.Ό Then
             fnt = New Font(ma.ml.kty, fntSize, FontStyle.Regular)
         Else
@@ -247,6 +255,7 @@ Partial Public Class insatu
 
                 If Checkグリッド印刷.Checked Then
                     '縦寸法 水平線
+                    pn.Dispose()
                     pn = New Pen(Brushes.Black)
                     pn.DashStyle = Drawing2D.DashStyle.Dot
                     pn.Width = 5
@@ -261,6 +270,10 @@ Partial Public Class insatu
             End If
         Next
 #End Region
+
+        pn.Dispose()
+        brs.Dispose()
+        fnt.Dispose()
 
     End Sub
 
