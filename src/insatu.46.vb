@@ -81,6 +81,7 @@ Partial Public Class insatu
         End If
 
         size = 8
+        f.Dispose()
         f = New Font(ma.mh.InsatuFont, size, FontStyle.Regular)
         x = ma.mh.PLeft
         ' When 取出位置 is 1.4, each header line sits 5 mm lower than otherwise. Lines are spaced 3 mm
@@ -143,6 +144,7 @@ Partial Public Class insatu
         If 取出位置 = 1.4 Then
             '透かし
             size = 72
+            f.Dispose()
             f = New Font(ma.ml.Ό(), size, FontStyle.Bold)
 
             shiyochuui_Print = ma.ml.sng()
@@ -180,6 +182,7 @@ Partial Public Class insatu
         Else
             '透かし
             size = 72
+            f.Dispose()
             f = New Font(ma.ml.Ό(), size, FontStyle.Bold)
 
             shiyochuui_Print = ma.ml.nsq()
@@ -214,6 +217,7 @@ Partial Public Class insatu
         End If
 
         size = 10.5
+        f.Dispose()
         f = New Font(ma.mh.InsatuFont, size, FontStyle.Regular)
 
 
@@ -278,6 +282,10 @@ Partial Public Class insatu
             End If
 
         End If
+
+        f.Dispose()
+        pen.Dispose()
+        brush.Dispose()
 
     End Sub
 
