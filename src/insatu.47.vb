@@ -94,6 +94,7 @@ Partial Public Class insatu
             ' The font follows the column scale. With bsw = 0.875 the size is 9 * 0.875 / 2, about
             ' 3.94.
             FontHeight = 9 * bsw / 2
+            DF.Dispose()
             DF = New Font(ma.mh.InsatuFont, FontHeight, Drawing.FontStyle.Regular)
         Else
             ' The table is always 175 wide: (25 + 15 * bsz) * bsw = 175. The label column is 25
@@ -115,6 +116,7 @@ Partial Public Class insatu
 
             ' For example bsw = 0.7 gives a 6.3 point font, so the text shrinks with the columns.
             FontHeight = 9 * bsw
+            DF.Dispose()
             DF = New Font(ma.mh.InsatuFont, FontHeight, Drawing.FontStyle.Regular)
         End If
 
@@ -1046,5 +1048,9 @@ step1:
         ZY1 = bqx - SZ.Height / 2
         g.DrawString(btv, DF, sb, ZX1, ZY1)
 step2:
+        DF.Dispose()
+        TT.Dispose()
+        sb.Dispose()
+        p.Dispose()
     End Sub
 End Class
