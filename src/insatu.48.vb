@@ -25,6 +25,7 @@ Partial Public Class insatu
         ' default layout.
         If brk = 1 Then
             ag = 9 * bsw / 2
+            ac.Dispose()
             ac = New Font(mh.InsatuFont, ag, FontStyle.Regular)
 
             ' bpu of 5 or less gives a left margin of 60 - bpu, so bpu = 2 gives 58; above 5 the
@@ -46,6 +47,7 @@ Partial Public Class insatu
             End If
         Else
             ag = 9 * bsw
+            ac.Dispose()
             ac = New Font(mh.InsatuFont, ag, FontStyle.Regular)
             If bpu <= 5 Then
                 mh.PLeft = 20 - bpu
@@ -984,5 +986,9 @@ Partial Public Class insatu
             aa.DrawString(btv, ac, ah, aj, ak)
         End If
 
+        ai.Dispose()
+        ah.Dispose()
+        ac.Dispose()
+        al.Dispose()
     End Sub
 End Class
