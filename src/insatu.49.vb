@@ -54,6 +54,7 @@ Partial Public Class insatu
                         ' both its Y ends lie within plus or minus SakuzuGosa of the axis Y, so it
                         ' runs along that axis.
                         If ma.mh.CadData(i, 0) = 7 And ma.mh.CadData(i, 8) = 1 And (ma.mh.CadData(i, 2) >= ma.mh.SinData(j, 2) - ma.mh.SakuzuGosa And ma.mh.CadData(i, 2) <= ma.mh.SinData(j, 2) + ma.mh.SakuzuGosa) And (ma.mh.CadData(i, 4) >= ma.mh.SinData(j, 2) - ma.mh.SakuzuGosa And ma.mh.CadData(i, 4) <= ma.mh.SinData(j, 2) + ma.mh.SakuzuGosa) Then
+                            pn.Dispose()
                             If Checkカラー印刷.Checked = True Then
                                 pn = New Pen(Brushes.Blue)
                             Else
@@ -89,6 +90,7 @@ Partial Public Class insatu
             ' The stored range is used only when no axis line was found. Equal ends mean an empty
             ' range, and nothing is drawn.
             If ma.mh.XWidth0(0) <> ma.mh.XWidth0(1) Then
+                pn.Dispose()
                 If Checkカラー印刷.Checked = True Then
                     pn = New Pen(Brushes.Blue)
                 Else
@@ -102,6 +104,7 @@ Partial Public Class insatu
                 g.DrawRectangle(pn, rect)
             End If
             If ma.mh.XWidth1(0) <> ma.mh.XWidth1(1) Then
+                pn.Dispose()
                 If Checkカラー印刷.Checked = True Then
                     pn = New Pen(Brushes.Blue)
                 Else
@@ -122,6 +125,7 @@ Partial Public Class insatu
                         ' within plus or minus SakuzuGosa of the axis X, and the band then spans
                         ' the line's Y ends.
                         If ma.mh.CadData(i, 0) = 7 And ma.mh.CadData(i, 8) = 1 And (ma.mh.CadData(i, 1) >= ma.mh.SinData(j, 1) - ma.mh.SakuzuGosa And ma.mh.CadData(i, 1) <= ma.mh.SinData(j, 1) + ma.mh.SakuzuGosa) And (ma.mh.CadData(i, 3) >= ma.mh.SinData(j, 1) - ma.mh.SakuzuGosa And ma.mh.CadData(i, 3) <= ma.mh.SinData(j, 1) + ma.mh.SakuzuGosa) Then
+                            pn.Dispose()
                             If Checkカラー印刷.Checked = True Then
                                 pn = New Pen(Brushes.Blue)
                             Else
@@ -148,6 +152,7 @@ Partial Public Class insatu
                 End If
             Next
             If ma.mh.YWidth0(0) <> ma.mh.YWidth0(1) Then
+                pn.Dispose()
                 If Checkカラー印刷.Checked = True Then
                     pn = New Pen(Brushes.Blue)
                 Else
@@ -161,6 +166,7 @@ Partial Public Class insatu
                 g.DrawRectangle(pn, rect)
             End If
             If ma.mh.YWidth1(0) <> ma.mh.YWidth1(1) Then
+                pn.Dispose()
                 If Checkカラー印刷.Checked = True Then
                     pn = New Pen(Brushes.Blue)
                 Else
@@ -189,6 +195,7 @@ jmp4891:
                 If ma.mh.SinData(j, 0) = 2 And ma.mh.SinData(j, 9) = ma.mh.YTori Then
                     For i = 1 To ma.mh.LineCount
                         If ma.mh.CadData(i, 0) = 7 And ma.mh.CadData(i, 8) = 2 And (ma.mh.CadData(i, 2) >= ma.mh.SinData(j, 2) - ma.mh.SakuzuGosa And ma.mh.CadData(i, 2) <= ma.mh.SinData(j, 2) + ma.mh.SakuzuGosa) And (ma.mh.CadData(i, 4) >= ma.mh.SinData(j, 2) - ma.mh.SakuzuGosa And ma.mh.CadData(i, 4) <= ma.mh.SinData(j, 2) + ma.mh.SakuzuGosa) Then
+                            pn.Dispose()
                             If Checkカラー印刷.Checked = True Then
                                 pn = New Pen(Brushes.Blue)
                             Else
@@ -212,6 +219,7 @@ jmp4891:
             Next
             ' This is the storey-2 fallback, reached only when no storey-2 line lay on the axis.
             If ma.mh.XWidth2(0) <> ma.mh.XWidth2(1) Then
+                pn.Dispose()
                 If Checkカラー印刷.Checked = True Then
                     pn = New Pen(Brushes.Blue)
                 Else
@@ -231,6 +239,7 @@ jmp4891:
                 If ma.mh.SinData(j, 0) = 1 And ma.mh.SinData(j, 9) = ma.mh.XTori Then
                     For i = 1 To ma.mh.LineCount
                         If ma.mh.CadData(i, 0) = 7 And ma.mh.CadData(i, 8) = 2 And (ma.mh.CadData(i, 1) >= ma.mh.SinData(j, 1) - ma.mh.SakuzuGosa And ma.mh.CadData(i, 1) <= ma.mh.SinData(j, 1) + ma.mh.SakuzuGosa) And (ma.mh.CadData(i, 3) >= ma.mh.SinData(j, 1) - ma.mh.SakuzuGosa And ma.mh.CadData(i, 3) <= ma.mh.SinData(j, 1) + ma.mh.SakuzuGosa) Then
+                            pn.Dispose()
                             If Checkカラー印刷.Checked = True Then
                                 pn = New Pen(Brushes.Blue)
                             Else
@@ -253,6 +262,7 @@ jmp4891:
                 End If
             Next
             If ma.mh.YWidth2(0) <> ma.mh.YWidth2(1) Then
+                pn.Dispose()
                 If Checkカラー印刷.Checked = True Then
                     pn = New Pen(Brushes.Blue)
                 Else
@@ -279,6 +289,7 @@ jmp4892:
                 If ma.mh.SinData(j, 0) = 2 And ma.mh.SinData(j, 9) = ma.mh.YTori Then
                     For i = 1 To ma.mh.LineCount
                         If ma.mh.CadData(i, 0) = 7 And ma.mh.CadData(i, 8) = 3 And (ma.mh.CadData(i, 2) >= ma.mh.SinData(j, 2) - ma.mh.SakuzuGosa And ma.mh.CadData(i, 2) <= ma.mh.SinData(j, 2) + ma.mh.SakuzuGosa) And (ma.mh.CadData(i, 4) >= ma.mh.SinData(j, 2) - ma.mh.SakuzuGosa And ma.mh.CadData(i, 4) <= ma.mh.SinData(j, 2) + ma.mh.SakuzuGosa) Then
+                            pn.Dispose()
                             If Checkカラー印刷.Checked = True Then
                                 pn = New Pen(Brushes.Blue)
                             Else
@@ -300,6 +311,7 @@ jmp4892:
                 End If
             Next
             If ma.mh.XWidth3(0) <> ma.mh.XWidth3(1) Then
+                pn.Dispose()
                 If Checkカラー印刷.Checked = True Then
                     pn = New Pen(Brushes.Blue)
                 Else
@@ -317,6 +329,7 @@ jmp4892:
                 If ma.mh.SinData(j, 0) = 1 And ma.mh.SinData(j, 9) = ma.mh.XTori Then
                     For i = 1 To ma.mh.LineCount
                         If ma.mh.CadData(i, 0) = 7 And ma.mh.CadData(i, 8) = 3 And (ma.mh.CadData(i, 1) >= ma.mh.SinData(j, 1) - ma.mh.SakuzuGosa And ma.mh.CadData(i, 1) <= ma.mh.SinData(j, 1) + ma.mh.SakuzuGosa) And (ma.mh.CadData(i, 3) >= ma.mh.SinData(j, 1) - ma.mh.SakuzuGosa And ma.mh.CadData(i, 3) <= ma.mh.SinData(j, 1) + ma.mh.SakuzuGosa) Then
+                            pn.Dispose()
                             If Checkカラー印刷.Checked = True Then
                                 pn = New Pen(Brushes.Blue)
                             Else
@@ -338,6 +351,7 @@ jmp4892:
                 End If
             Next
             If ma.mh.YWidth3(0) <> ma.mh.YWidth3(1) Then
+                pn.Dispose()
                 If Checkカラー印刷.Checked = True Then
                     pn = New Pen(Brushes.Blue)
                 Else
@@ -357,6 +371,7 @@ jmp4893:
 jmp002:
         ' Labels use a size-1000 font, independent of the size-9 font made at the start.
         fsize = 1000
+        fnt.Dispose()
         If ma.mh.InsatuFont = ma.ml.Ό Then
             fnt = New Drawing.Font(ma.ml.kty, fsize)
         Else
@@ -376,12 +391,14 @@ jmp002:
             For i = 1 To ma.mh.SinCount
                 If ma.mh.SinData(i, 0) = 1 Then
                     ' In colour, a column 7 value of 9 gives green and a value of 2 gives red.
+                    br.Dispose()
                     If Checkカラー印刷.Checked = True Then
                         If ma.mh.SinData(i, 7) = 9 Then
                             br = New Drawing.SolidBrush(ColorTranslator.FromOle(RGB(0, 125, 0)))
-                        End If
-                        If ma.mh.SinData(i, 7) = 2 Then
+                        ElseIf ma.mh.SinData(i, 7) = 2 Then
                             br = New Drawing.SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
+                        Else
+                            br = New Drawing.SolidBrush(Drawing.Color.Black)
                         End If
                     Else
                         br = New Drawing.SolidBrush(Drawing.Color.Black)
@@ -424,12 +441,14 @@ jmp002:
 
             For i = 1 To ma.mh.SinCount
                 If ma.mh.SinData(i, 0) = 2 Then
+                    br.Dispose()
                     If Checkカラー印刷.Checked = True Then
                         If ma.mh.SinData(i, 7) = 9 Then
                             br = New Drawing.SolidBrush(ColorTranslator.FromOle(RGB(0, 125, 0)))
-                        End If
-                        If ma.mh.SinData(i, 7) = 2 Then
+                        ElseIf ma.mh.SinData(i, 7) = 2 Then
                             br = New Drawing.SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
+                        Else
+                            br = New Drawing.SolidBrush(Drawing.Color.Black)
                         End If
                     Else
                         br = New Drawing.SolidBrush(Drawing.Color.Black)
@@ -468,5 +487,8 @@ jmp002:
         End If
         ' Undoes the flip made before the labels.
         g.ScaleTransform(1.0!, -1.0!)
+        fnt.Dispose()
+        br.Dispose()
+        pn.Dispose()
     End Sub
 End Class
