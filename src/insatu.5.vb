@@ -34,6 +34,7 @@ Partial Public Class insatu
         '//////////////////////////////////////////////////////////////////////////////////////////////////////
         '壁量計算表
         FontSize = 12
+        FontObj.Dispose()
         FontObj = New Font(ma.mh.InsatuFont, FontSize, FontStyle.Regular)
         LLmoji = ma.ml.loz
         LMsize = e.MeasureString(LLmoji, FontObj, 3000, LF)
@@ -44,6 +45,7 @@ Partial Public Class insatu
         'タイトル
         ''''罫線
         FontSize = 8
+        FontObj.Dispose()
         FontObj = New Font(ma.mh.InsatuFont, FontSize, FontStyle.Regular)
         Pen1.Width = 0.1
         ' saedX carries the running vertical position. saedY keeps the top rule, so the column
@@ -163,6 +165,7 @@ Partial Public Class insatu
                     ' The note is 6 point and sits 3 units below the row line, so it fits between
                     ' the 8-point value above it and the value 6 units below.
                     FontSize = 6
+                    FontObj.Dispose()
                     FontObj = New Font(ma.mh.InsatuFont, FontSize, FontStyle.Regular)
                     LLmoji = ma.ml.oik
                     LMsize = e.MeasureString(LLmoji, FontObj, 5000, LF)
@@ -170,8 +173,10 @@ Partial Public Class insatu
                     LTop = saedX + 3 - LMsize.Height / 2
                     e.DrawString(LLmoji, FontObj, Brushes.Black, LLeft, LTop)
                     FontSize = 8
+                    FontObj.Dispose()
                     FontObj = New Font(ma.mh.InsatuFont, FontSize, FontStyle.Regular)
                     FontSize = 6
+                    FontObj.Dispose()
                     FontObj = New Font(ma.mh.InsatuFont, FontSize, FontStyle.Regular)
                     ' When both the Check偏心率 side and the Check壁率比 side apply, the note is Πи or
                     ' Πй. The Check偏心率 side alone gives Πк or Πл, and the Check壁率比 side alone
@@ -221,6 +226,7 @@ Partial Public Class insatu
                     ' FontObj must be back at 8 point here. The second value, the component
                     ' columns below and the footnote after the loop all reuse it.
                     FontSize = 8
+                    FontObj.Dispose()
                     FontObj = New Font(ma.mh.InsatuFont, FontSize, FontStyle.Regular)
                     LLmoji = Format(Val(ma.mh.KabeYoso(PCount, 8)), ma.ml.kfa)
                     LMsize = e.MeasureString(LLmoji, FontObj, 5000, LF)
@@ -234,6 +240,7 @@ Partial Public Class insatu
                     LTop = saedX - LMsize.Height / 2
                     e.DrawString(LLmoji, FontObj, Brushes.Black, LLeft, LTop)
                     FontSize = 6
+                    FontObj.Dispose()
                     FontObj = New Font(ma.mh.InsatuFont, FontSize, FontStyle.Regular)
                     If ma.mh.TokusyuKabeHkeisanChk And ma.mh.TokusyuKabeJkeisanChk And Check偏心率.Checked And Check壁率比.Checked And (ma.mh.Bairiitu50upChk(0) Or ma.mh.Bairiitu50upChk(1) Or ma.mh.Bairiitu50upChk(2)) And (ma.mh.Jusoku50upChk(0) Or ma.mh.Jusoku50upChk(1) Or ma.mh.Jusoku50upChk(2)) Then
                         If My.Forms.maincad.Radio軸組工法.Checked Then
@@ -275,6 +282,7 @@ Partial Public Class insatu
                         End If
                     End If
                     FontSize = 8
+                    FontObj.Dispose()
                     FontObj = New Font(ma.mh.InsatuFont, FontSize, FontStyle.Regular)
                     LLmoji = Format(Val(ma.mh.KabeYoso(PCount, 8)), ma.ml.kfa)
                     LMsize = e.MeasureString(LLmoji, FontObj, 5000, LF)
@@ -282,12 +290,13 @@ Partial Public Class insatu
                     LTop = saedX + 6 - LMsize.Height / 2
                     e.DrawString(LLmoji, FontObj, Brushes.Black, LLeft, LTop)
                 ElseIf Val(ma.mh.KabeYoso(PCount, 9)) = 1 And Val(ma.mh.KabeYoso(PCount, 6)) < Val(ma.mh.KabeYoso(PCount, 13)) And ma.mh.Nchi50upChk Then
-                    LLmoji = Format(ma.mh.KabeYoso(PCount, 6), ma.ml.kfa)
+                    LLmoji = Format(Val(ma.mh.KabeYoso(PCount, 6)), ma.ml.kfa)
                     LMsize = e.MeasureString(LLmoji, FontObj, 5000, LF)
                     LLeft = ma.mh.PLeft + 7.5 + 20 - LMsize.Width / 2
                     LTop = saedX - LMsize.Height / 2
                     e.DrawString(LLmoji, FontObj, Brushes.Black, LLeft, LTop)
                     FontSize = 6
+                    FontObj.Dispose()
                     FontObj = New Font(ma.mh.InsatuFont, FontSize, FontStyle.Regular)
                     If ma.mh.TokusyuKabeHkeisanChk And ma.mh.TokusyuKabeJkeisanChk And Check偏心率.Checked And Check壁率比.Checked And (ma.mh.Bairiitu50upChk(0) Or ma.mh.Bairiitu50upChk(1) Or ma.mh.Bairiitu50upChk(2)) And (ma.mh.Jusoku50upChk(0) Or ma.mh.Jusoku50upChk(1) Or ma.mh.Jusoku50upChk(2)) Then
                         If My.Forms.maincad.Radio軸組工法.Checked Then
@@ -329,6 +338,7 @@ Partial Public Class insatu
                         End If
                     End If
                     FontSize = 8
+                    FontObj.Dispose()
                     FontObj = New Font(ma.mh.InsatuFont, FontSize, FontStyle.Regular)
                     LLmoji = Format(Val(ma.mh.KabeYoso(PCount, 13)), ma.ml.kfa)
                     LMsize = e.MeasureString(LLmoji, FontObj, 5000, LF)
@@ -444,18 +454,25 @@ Partial Public Class insatu
             e.DrawString(LLmoji, FontObj, Brushes.Black, LLeft, LTop)
         End If
         ' This keeps the normal path from falling into the error block.
+        FontObj.Dispose()
+        Pen1.Dispose()
+        Line2.Dispose()
         Exit Sub
 mojiout:
         ' The notice is centred at x = 105 from the page origin, not from PLeft, and 140 units
         ' below PTop. An error raised inside this handler is not caught again and passes to the
         ' caller.
         FontSize = 72
+        FontObj.Dispose()
         FontObj = New Font(ma.ml.Ό, FontSize, FontStyle.Bold)
         LLmoji = ma.ml.nxn
         LMsize = e.MeasureString(LLmoji, FontObj, 5000, LF)
         LLeft = 105 - LMsize.Width / 2
         LTop = ma.mh.PTop + 140 - LMsize.Height / 2
         e.DrawString(LLmoji, FontObj, Brushes.Gray, LLeft, LTop)
+        FontObj.Dispose()
+        Pen1.Dispose()
+        Line2.Dispose()
     End Sub
 
 End Class
