@@ -75,6 +75,7 @@ Partial Public Class insatu
         End If
 
         fntSize = 8
+        txtfnt.Dispose()
         txtfnt = New Font(ma.mh.InsatuFont, fntSize, FontStyle.Regular)
         lx = ma.mh.PLeft
         ' sItemName1 = 1.4 selects the wide layout. Header lines drop 5 mm and the watermark
@@ -130,6 +131,7 @@ Partial Public Class insatu
 
         If sItemName1 = 1.4 Then
             fntSize = 72
+            txtfnt.Dispose()
             txtfnt = New Font(ma.ml.Ό, fntSize, FontStyle.Bold)
             文字列描画2 = ma.ml.sng
             ' The text is measured so each copy can be centred. Five copies are drawn 50 mm apart,
@@ -153,6 +155,7 @@ Partial Public Class insatu
             g.DrawString(文字列描画2, txtfnt, Brushes.Gray, lx, ly)
         Else
             fntSize = 72
+            txtfnt.Dispose()
             txtfnt = New Font(ma.ml.Ό, fntSize, FontStyle.Bold)
             文字列描画2 = ma.ml.nsq
             sz = g.MeasureString(文字列描画2, txtfnt, 5000, sf)
@@ -175,6 +178,7 @@ Partial Public Class insatu
         End If
 
         fntSize = 10.5
+        txtfnt.Dispose()
         txtfnt = New Font(ma.mh.InsatuFont, fntSize, FontStyle.Regular)
         If Checkページ印刷.Checked = True Then
             ' The number jumps to aL(1) only when that is above the current counter, so printed
@@ -230,5 +234,9 @@ Partial Public Class insatu
                 g.DrawString(文字列描画1, txtfnt, Brushes.Black, lx, ly)
             End If
         End If
+        txtfnt.Dispose()
+        sf.Dispose()
+        br.Dispose()
+        pn.Dispose()
     End Sub
 End Class
