@@ -68,6 +68,7 @@ Partial Public Class insatu
                 Kname2 &= ml.Λө()
             End If
         End If
+        fnt.Dispose()
         fsize = 8
         fnt = New Font(InsatuFont, fsize, FontStyle.Regular)
         x = CSng(PLeft)
@@ -117,6 +118,7 @@ Partial Public Class insatu
                 g.DrawString(Kname2, fnt, Brushes.Black, x, y)
             End If
         End If
+        fnt.Dispose()
         ' The notice is drawn five times, 50 mm apart from PTop+40 to PTop+240. Each copy is
         ' centred on x = 205 here or x = 105 below, using its measured size.
         If Check平面図荷重金物ConV = 1.4 Then
@@ -162,6 +164,7 @@ Partial Public Class insatu
             y = CSng(PTop + 240 - sz.Height / 2)
             g.DrawString(Fudanme1, fnt, Brushes.Gray, x, y)
         End If
+        fnt.Dispose()
         fsize = 10.5
         fnt = New Font(InsatuFont, fsize, FontStyle.Regular)
         If Checkページ印刷.Checked Then
@@ -210,5 +213,8 @@ Partial Public Class insatu
                 g.DrawString(Kname2, fnt, Brushes.Black, x, y)
             End If
         End If
+        fnt.Dispose()
+        brsh.Dispose()
+        pen1.Dispose()
     End Sub
 End Class
