@@ -87,6 +87,7 @@ Partial Public Class insatu
 
         End If
         Vj8 = 8
+        V_fontj8.Dispose()
         V_fontj8 = New Font(InsatuFont, Vj8, FontStyle.Regular)
         x = PLeft
         ' With a separation of 1.4 the header block starts 5 mm lower. Its lines then sit 3 mm
@@ -210,6 +211,8 @@ Partial Public Class insatu
         End If
 
         Vj8 = 10.5
+        V_fontタイトル.Dispose()
+        V_fontj8.Dispose()
         V_fontj8 = New Font(InsatuFont, Vj8, FontStyle.Regular)
 
         If Checkページ印刷.Checked = True Then
@@ -270,6 +273,9 @@ Partial Public Class insatu
 
         End If
 
+        V_fontj8.Dispose()
+        V_penBlack.Dispose()
+        V_brushBlack.Dispose()
 
     End Sub
 
