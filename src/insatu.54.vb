@@ -65,6 +65,7 @@ Partial Public Class insatu
             End If
         End If
         fontSize = 8
+        textFont.Dispose()
         textFont = New Drawing.Font(mh.InsatuFont, fontSize, FontStyle.Regular)
         posX = mh.PLeft
 
@@ -128,6 +129,7 @@ Partial Public Class insatu
         End If
         If bto = 1.4 Then
             fontSize = 72
+            textFont.Dispose()
             textFont = New Drawing.Font(ml.Ό(), fontSize, FontStyle.Bold)
             btw = ml.sng()
 
@@ -160,6 +162,7 @@ Partial Public Class insatu
 
         Else
             fontSize = 72
+            textFont.Dispose()
             textFont = New Drawing.Font(ml.Ό(), fontSize, FontStyle.Bold)
             btw = ml.nsq()
 
@@ -195,6 +198,7 @@ Partial Public Class insatu
 
         fontSize = 10.5
 
+        textFont.Dispose()
         textFont = New Drawing.Font(mh.InsatuFont, fontSize, FontStyle.Regular)
         ' tax may close the form and exit the application before the page number is drawn and btg
         ' is advanced.
@@ -265,6 +269,10 @@ Partial Public Class insatu
             End If
         End If
 
+        textFont.Dispose()
+        fmt.Dispose()
+        blackBrush.Dispose()
+        blackPen.Dispose()
     End Sub
 
     Private Sub tax()
