@@ -67,6 +67,7 @@ Partial Public Class insatu
 			End If
 		End If
 		
+		ab.Dispose()
 		ac = 8
 		ab = New Font(ma.mh.InsatuFont, ac, System.Drawing.FontStyle.Regular)
 		af = ma.mh.PLeft
@@ -124,6 +125,7 @@ Partial Public Class insatu
 		If bto = 1.4 Then
 			
 			ac = 72
+			ab.Dispose()
 			ab = New Font(ma.ml.Ό, ac, System.Drawing.FontStyle.Bold)
 			btw = ma.ml.sng
 			' The watermark is centred on x = 205 mm and repeated every 50 mm down from PTop + 40.
@@ -146,6 +148,7 @@ Partial Public Class insatu
 			aa.DrawString(btw, ab, System.Drawing.Brushes.Gray, af, ag)
 		Else
 			ac = 72
+			ab.Dispose()
 			ab = New Font(ma.ml.Ό, ac, System.Drawing.FontStyle.Bold)
 			btw = ma.ml.nsq
 			
@@ -172,6 +175,7 @@ Partial Public Class insatu
 			
 		End If
 		
+		ab.Dispose()
 		ac = 10.5
 		ab = New Font(ma.mh.InsatuFont, ac, System.Drawing.FontStyle.Regular)
 		
@@ -230,5 +234,9 @@ Partial Public Class insatu
 			
 		End If
 
+		ab.Dispose()
+		ad.Dispose()
+		ae.Dispose()
+		ah.Dispose()
 	End Sub
 End Class
