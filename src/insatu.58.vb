@@ -57,6 +57,7 @@ Partial Public Class insatu
         FSize = 12
         ' This Font constructor sizes the font in points, independent of the Graphics page unit
         ' used for the coordinates.
+        MyFont.Dispose()
         MyFont = New Font(mh.InsatuFont, FSize, FontStyle.Regular)
 
         If mh.KanaKanriCHK = True Then
@@ -86,6 +87,7 @@ Partial Public Class insatu
         '罫線1
         bqx = mh.PTop + 16
         FSize = 8
+        MyFont.Dispose()
         MyFont = New Font(mh.InsatuFont, FSize, FontStyle.Regular)
 
 
@@ -932,6 +934,11 @@ Partial Public Class insatu
         p.Width = 0.1
         ' Drawn thin after Width is reset, starting from bqz so that it skips the heading row.
         aa.DrawLine(p, mh.PLeft + 25, bqz, mh.PLeft + 25, bqx)
+
+        MyFont.Dispose()
+        stringFormat1.Dispose()
+        SB.Dispose()
+        pn.Dispose()
 
     End Sub
 End Class
