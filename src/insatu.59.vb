@@ -76,6 +76,7 @@ Partial Public Class insatu
         End If
 
         fsz = 8  '  200110
+        fnt.Dispose()
         fnt = New Font(ma.mh.InsatuFont, fsz, FontStyle.Regular)
         xx = ma.mh.PLeft
         If bto = 1.4 Then
@@ -129,6 +130,7 @@ Partial Public Class insatu
         ' Five watermark copies 50 mm apart, centred on PTop + 40, 90, 140, 190 and 240.
         If bto = 1.4 Then
             fsz = 72
+            fnt.Dispose()
             fnt = New Font(ma.ml.Ό(), fsz, FontStyle.Bold)
             btw = ma.ml.sng()
             SS = gr.MeasureString(btw, fnt, 5000, sk)
@@ -150,6 +152,7 @@ Partial Public Class insatu
             gr.DrawString(btw, fnt, Brushes.Gray, xx, yy)
         Else
             fsz = 72
+            fnt.Dispose()
             fnt = New Font(ma.ml.Ό(), fsz, FontStyle.Bold)
             btw = ma.ml.nsq()
             SS = gr.MeasureString(btw, fnt, 5000, sk)
@@ -173,6 +176,7 @@ Partial Public Class insatu
 
 
         fsz = 10.5
+        fnt.Dispose()
         fnt = New Font(ma.mh.InsatuFont, fsz, FontStyle.Regular) 'ver6.1.4ver9
         If Checkページ印刷.Checked = True Then
             ' Jumps the counter to the page stored in bth only when that page is ahead of btg, so
@@ -223,6 +227,10 @@ Partial Public Class insatu
             End If
 
         End If
+        fnt.Dispose()
+        sk.Dispose()
+        brs.Dispose()
+        red.Dispose()
     End Sub
 
 
