@@ -55,6 +55,7 @@ Partial Public Class insatu
             If ma.mh.建物重量選択3Chk = 2 Then btv = btv & ma.ml.ΛӨ()
             If ma.mh.建物重量選択3Chk = 3 Then btv = btv & ma.ml.Λө()
         End If
+        fnt.Dispose()
         fontSize = 8
         fnt = New Font(ma.mh.InsatuFont, fontSize, FontStyle.Regular)
         x = ma.mh.PLeft
@@ -108,6 +109,7 @@ Partial Public Class insatu
         End If
         ' The watermark is drawn five times, 50 mm apart from PTop+40 to PTop+240, centred on x
         ' 205 here and on x 105 in the other branch.
+        fnt.Dispose()
         If bto = 1.4 Then '' 1頁に4枚の場合
             fontSize = 72
             fnt = New Font(ma.ml.Ό(), fontSize, FontStyle.Bold)
@@ -151,6 +153,7 @@ Partial Public Class insatu
             y = ma.mh.PTop + 240 - textSize.Height / 2
             gr.DrawString(btw, fnt, Brushes.Gray, x, y)
         End If
+        fnt.Dispose()
         fontSize = 10.5
         fnt = New Font(ma.mh.InsatuFont, fontSize, FontStyle.Regular)
         If Checkページ印刷.Checked = True Then
@@ -205,6 +208,9 @@ Partial Public Class insatu
                 gr.DrawString(btv, fnt, Brushes.Black, x, y)
             End If
         End If
+        fnt.Dispose()
+        pen.Dispose()
+        brush.Dispose()
     End Sub
     Private Sub tbe()
         If ma.mh.stuwwxy = True Then
