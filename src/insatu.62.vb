@@ -78,6 +78,7 @@ Partial Public Class insatu
             End If
         End If
 
+        fnt.Dispose()
         fntSize = 8
         fnt = New System.Drawing.Font(ma.mh.InsatuFont, fntSize, System.Drawing.FontStyle.Regular)
         posX = ma.mh.PLeft
@@ -140,6 +141,7 @@ Partial Public Class insatu
 
         If bto = 1.4 Then
 
+            fnt.Dispose()
             fntSize = 72
             fnt = New System.Drawing.Font(ma.ml.Ό, fntSize, System.Drawing.FontStyle.Bold)
             btw = ma.ml.sng()
@@ -176,6 +178,7 @@ Partial Public Class insatu
 
         Else
 
+            fnt.Dispose()
             fntSize = 72
             fnt = New System.Drawing.Font(ma.ml.Ό, fntSize, System.Drawing.FontStyle.Bold)
             btw = ma.ml.nsq()
@@ -211,6 +214,7 @@ Partial Public Class insatu
 
         End If
 
+        fnt.Dispose()
         fntSize = 10.5
         fnt = New System.Drawing.Font(ma.mh.InsatuFont, fntSize, System.Drawing.FontStyle.Regular)
 
@@ -287,6 +291,11 @@ Partial Public Class insatu
             End If
 
         End If
+
+        fnt.Dispose()
+        fmt.Dispose()
+        blackBrush.Dispose()
+        blackPen.Dispose()
 
     End Sub
 End Class
