@@ -94,6 +94,7 @@ Partial Public Class insatu
 
 
         size = 8
+        pFont.Dispose()
         pFont = New Font(mh.InsatuFont, size, FontStyle.Regular)
         posX = mh.PLeft
         ' Under 1.4 every header row sits 5 mm lower than otherwise. Rows are 3 mm apart.
@@ -155,6 +156,7 @@ Partial Public Class insatu
         ' wide text starts at 155.
         If (mPrintPageDegr = 1.4) Then
             size = 72
+            pFont.Dispose()
             pFont = New Font(ml.Ό, size, FontStyle.Bold)
             strDraw = ml.sng()
             Dim stringSize1 As SizeF = g.MeasureString(strDraw, pFont, 5000, sf)
@@ -182,6 +184,7 @@ Partial Public Class insatu
 
         Else
             size = 72
+            pFont.Dispose()
             pFont = New Font(ml.Ό, size, FontStyle.Bold)
             strDraw = ml.nsq()
             Dim stringSize1 As SizeF = g.MeasureString(strDraw, pFont, 5000, sf)
@@ -212,6 +215,7 @@ Partial Public Class insatu
 
         '印刷ページ
         size = 10.5
+        pFont.Dispose()
         pFont = New Font(mh.InsatuFont, size, FontStyle.Regular)
 
         ' mPrintPage0 is a running counter that goes up on every call. The plan-view branches only
@@ -260,6 +264,9 @@ Partial Public Class insatu
                 g.DrawString(myTitleName, pFont, Brushes.Black, posX, posY)
             End If
         End If
+        pFont.Dispose()
+        p.Dispose()
+        myBrush.Dispose()
     End Sub
 
 End Class
