@@ -70,6 +70,7 @@ Partial Public Class insatu
         End If
 
         fntSize = 8
+        fnt.Dispose()
         fnt = New Font(ma.mh.InsatuFont, fntSize, FontStyle.Regular)
         x = CSng(ma.mh.PLeft)
         ' Header lines are 3 mm apart. They start 5 mm above PTop when PaperRatio is 1.4 and 10 mm
@@ -126,6 +127,7 @@ Partial Public Class insatu
         ' (ratio 1.4) or x = 105.
         If PaperRatio = 1.4 Then
             fntSize = 72
+            fnt.Dispose()
             fnt = New Font(ma.ml.Ό(), fntSize, FontStyle.Bold)
             strWatermark = ma.ml.sng()
             ' A 5000 layout width keeps the 72 pt text on one line.
@@ -148,6 +150,7 @@ Partial Public Class insatu
             g.DrawString(strWatermark, fnt, Brushes.Gray, x, y)
         Else
             fntSize = 72
+            fnt.Dispose()
             fnt = New Font(ma.ml.Ό(), fntSize, FontStyle.Bold)
             strWatermark = ma.ml.nsq()
             sz = g.MeasureString(strWatermark, fnt, 5000, sf)
@@ -170,6 +173,7 @@ Partial Public Class insatu
         End If
 
         fntSize = 10.5
+        fnt.Dispose()
         fnt = New Font(ma.mh.InsatuFont, fntSize, FontStyle.Regular)
         If Checkページ印刷.Checked Then
             ' For reports 31 and 32, page jumps forward to the external page count when that is
@@ -217,6 +221,10 @@ Partial Public Class insatu
                 g.DrawString(strText, fnt, Brushes.Black, x, y)
             End If
         End If
+        fnt.Dispose()
+        sf.Dispose()
+        blackPen.Dispose()
+        blackBrush.Dispose()
     End Sub
 
     ''' <summary>
