@@ -108,13 +108,13 @@ Partial Public Class insatu
                                         mh.KenkokuSetugo1(Xi + 1, 3) = mh.CadData(Xi2, 10)
 
                                     End If
-                                    ' A brace is looked for only when the wall is 900 to 2000
-                                    ' long, both ends included. It must be a type 41 line of the
+                                    ' A brace is looked for only when the wall is 900 or more
+                                    ' long. It must be a type 41 line of the
                                     ' same group with column 9 = 1 and both ends matching, drawn
                                     ' in either direction. Every matching brace above 1.5
                                     ' overwrites column 29, so the last one in CadData order is
                                     ' kept.
-                                    If mh.SumSyahen >= 900 And mh.SumSyahen <= 2000 Then
+                                    If mh.SumSyahen >= 900 Then
                                         For Xc = 1 To mh.LineCount
                                             If mh.CadData(Xc, 0) = 41 And mh.CadData(Xc, 8) = mh.CadData(Xi2, 8) And mh.CadData(Xc, 9) = 1 Then
                                                 If mh.CadData(Xc, 2) >= mh.CadData(Xi2, 2) - mh.SakuzuGosa And mh.CadData(Xc, 2) <= mh.CadData(Xi2, 2) + mh.SakuzuGosa And mh.CadData(Xc, 4) >= mh.CadData(Xi2, 4) - mh.SakuzuGosa And mh.CadData(Xc, 4) <= mh.CadData(Xi2, 4) + mh.SakuzuGosa And mh.CadData(Xc, 1) >= mh.CadData(Xi2, 1) - mh.SakuzuGosa And mh.CadData(Xc, 1) <= mh.CadData(Xi2, 1) + mh.SakuzuGosa And mh.CadData(Xc, 3) >= mh.CadData(Xi2, 3) - mh.SakuzuGosa And mh.CadData(Xc, 3) <= mh.CadData(Xi2, 3) + mh.SakuzuGosa Then
