@@ -25,6 +25,7 @@ Partial Public Class insatu
         Dim jbrush As SolidBrush
         Dim jpen As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
         jbrush = New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))
+        ' jbrush is not drawn with below; it is released at the end of this method.
         fontsize = 9
         jfont = New Font(mh.InsatuFont, fontsize, FontStyle.Regular)
         Dim pt() As Point
@@ -47,6 +48,7 @@ Partial Public Class insatu
         ReDim cnt2(1)
 
         fontsize = 12
+        jfont.Dispose()
         jfont = New Font(mh.InsatuFont, fontsize, FontStyle.Regular)
         ' typeNo 1 to 3 pick the title; any other value leaves moji1 holding whatever it held
         ' before.
@@ -92,6 +94,7 @@ Partial Public Class insatu
             End If
         Next
         fontsize = 9
+        jfont.Dispose()
         jfont = New Font(mh.InsatuFont, fontsize, FontStyle.Regular)
         If overFlag = 1 Then
             moji1 = ml.ΠЧ()
@@ -141,9 +144,9 @@ Partial Public Class insatu
         sy = mh.PTop - 2
         syx = mh.PTop - 2
         ' Each of the three grid layouts has 6-unit rows from sy to sy + 30. The grid is 90 wide
-        ' for coordinates only and 142 wide when corner counts (sumiPrint = 1) add columns at sx +
-        ' 120 and sx + 142. The column line at sx + 60 stops at sy + 18 because only the header
-        ' and the two coordinate rows split into X and Y.
+        ' for coordinates only and 142 wide, with columns at sx + 120 and sx + 142, when corner
+        ' counts (sumiPrint = 1) or ratio rows are printed. The column line at sx + 60 stops at
+        ' sy + 18 because only the header and the two coordinate rows split into X and Y.
         If sumiPrint = 0 And (typeNo = 1 Or tyokaPrint = 0) Then
             g.DrawLine(jpen, sx, sy, sx + 90, sy)
             g.DrawLine(jpen, sx, sy + 6, sx + 90, sy + 6)
@@ -175,7 +178,7 @@ Partial Public Class insatu
             g.DrawLine(jpen, sx + 90, sy, sx + 90, sy + 30)
             g.DrawLine(jpen, sx + 120, sy, sx + 120, sy + 30)
             g.DrawLine(jpen, sx + 142, sy, sx + 142, sy + 30)
-        ElseIf sumiPrint = 1 Then
+        Else
             g.DrawLine(jpen, sx, sy, sx + 142, sy)
             g.DrawLine(jpen, sx, sy + 6, sx + 142, sy + 6)
             g.DrawLine(jpen, sx, sy + 12, sx + 142, sy + 12)
@@ -393,6 +396,7 @@ Partial Public Class insatu
         ' changes their colour.
         If maincad.Radio軸組工法.Checked And checksiji = 1 Then
             rowY = sy + 21
+            jpen.Dispose()
             If Checkカラー印刷.Checked Then
                 jpen = New Pen(Brushes.Red)
             Else
@@ -412,6 +416,7 @@ Partial Public Class insatu
             g.DrawString(moji1, jfont, Brushes.Black, plx, ply)
 
             rowY = rowY + 6
+            jpen.Dispose()
             If Checkカラー印刷.Checked Then
                 jpen = New Pen(Brushes.Red)
             Else
@@ -718,6 +723,10 @@ Partial Public Class insatu
 
         End If
 
+        jpen.Dispose()
+        jbrush.Dispose()
+        jfont.Dispose()
+        sfmt.Dispose()
     End Sub
 
 
