@@ -17,8 +17,11 @@ Partial Public Class SankozuSansyo
                 ' maincad.ListBox2 is used as a scratch list of encoded positions, stored as
                 ' position * 10 + 500000. The matching loop below decodes them with (value -
                 ' 500000) / 10, so both formulas must change together. For example, 910 is stored
-                ' as 509100 and read back as 910.
-                maincad.ListBox2.Items.Add(ma.mh.SinData(ii, 1) * 10 + 500000)
+                ' as 509100 and read back as 910. A position is stored once, however many lines
+                ' share it.
+                If Not maincad.ListBox2.Items.Contains(CDbl(ma.mh.SinData(ii, 1) * 10 + 500000)) Then
+                    maincad.ListBox2.Items.Add(CDbl(ma.mh.SinData(ii, 1) * 10 + 500000))
+                End If
             End If
         Next
         ' The X half is guarded with If rather than Exit Sub so that the Y half still runs when
@@ -27,8 +30,8 @@ Partial Public Class SankozuSansyo
             For kk = 0 To maincad.ListBox2.Items.Count - 1
                 For ii = 1 To ma.mh.SinCount
                     ' Each stored position matches every X line within plus or minus SakuzuGosa of
-                    ' it. Lines closer together than that tolerance are therefore added more than
-                    ' once, both to the grid and to ListBox1.
+                    ' it. Lines closer together than that tolerance, but not at one position, are
+                    ' therefore added more than once, both to the grid and to ListBox1.
                     If ma.mh.SinData(ii, 0) = 1 And ma.mh.SinData(ii, 1) - ma.mh.SakuzuGosa <= (Val(maincad.ListBox2.Items(kk).ToString) - 500000) / 10 And ma.mh.SinData(ii, 1) + ma.mh.SakuzuGosa >= (Val(maincad.ListBox2.Items(kk).ToString) - 500000) / 10 Then
                         '座標判定
                         If maincad.任意軸名ToolStripMenuItem.Checked = True Then
@@ -80,7 +83,9 @@ Partial Public Class SankozuSansyo
         ListBox2.Items.Clear()
         For ii = 1 To ma.mh.SinCount
             If ma.mh.SinData(ii, 0) = 2 Then
-                maincad.ListBox2.Items.Add(ma.mh.SinData(ii, 2) * 10 + 500000)
+                If Not maincad.ListBox2.Items.Contains(CDbl(ma.mh.SinData(ii, 2) * 10 + 500000)) Then
+                    maincad.ListBox2.Items.Add(CDbl(ma.mh.SinData(ii, 2) * 10 + 500000))
+                End If
             End If
         Next
         ' Here an early exit is fine, because nothing follows the Y half.
