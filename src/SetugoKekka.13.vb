@@ -216,11 +216,11 @@ Partial Public Class SetugoKekka
 
                         If My.Forms.maincad.任意軸名ToolStripMenuItem.Checked = True Then
                             If Val(mh.TairyokuKabeSen1X(j, 0)) > 0 Then
+                                msg = ""
                                 For k = 1 To mh.SinCount
                                     ' X wall lines take names from SinData rows of type 2, and Y
                                     ' lines use type 1. When several rows match, the last one
-                                    ' wins; when none does, msg is not reassigned and keeps the
-                                    ' text drawn before it.
+                                    ' wins; when none does, the name is blank.
                                     If mh.SinData(k, 0) = 2 And mh.SinData(k, 9) = Val(mh.TairyokuKabeSen1X(j, 0)) Then
                                         msg = mh.SinData(k, 18)
                                     End If
@@ -389,6 +389,7 @@ Partial Public Class SetugoKekka
 
                         If My.Forms.maincad.任意軸名ToolStripMenuItem.Checked = True Then
                             If Val(mh.TairyokuKabeSen1Y(j, 0)) > 0 Then
+                                msg = ""
                                 For k = 1 To mh.SinCount
                                     If mh.SinData(k, 0) = 1 And mh.SinData(k, 9) = Val(mh.TairyokuKabeSen1Y(j, 0)) Then
                                         msg = mh.SinData(k, 18)
@@ -557,6 +558,7 @@ Partial Public Class SetugoKekka
 
                         If My.Forms.maincad.任意軸名ToolStripMenuItem.Checked = True Then
                             If Val(mh.TairyokuKabeSen2X(j, 0)) > 0 Then
+                                msg = ""
                                 For k = 1 To mh.SinCount
                                     If mh.SinData(k, 0) = 2 And mh.SinData(k, 9) = Val(mh.TairyokuKabeSen2X(j, 0)) Then
                                         msg = mh.SinData(k, 18)
@@ -704,6 +706,7 @@ Partial Public Class SetugoKekka
 
                         If My.Forms.maincad.任意軸名ToolStripMenuItem.Checked = True Then
                             If Val(mh.TairyokuKabeSen2Y(j, 0)) > 0 Then
+                                msg = ""
                                 For k = 1 To mh.SinCount
                                     If mh.SinData(k, 0) = 1 And mh.SinData(k, 9) = Val(mh.TairyokuKabeSen2Y(j, 0)) Then
                                         msg = mh.SinData(k, 18)
