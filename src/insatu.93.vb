@@ -245,6 +245,7 @@ Partial Public Class insatu
                         ' wall's axis number, and the last such row wins. An axis number of zero
                         ' or less prints no name.
                         If Val(TairyokuKabeSen2X(j, 0)) > 0 Then
+                            btv = ""
                             For k = 1 To SinCount
                                 If SinData(k, 0) = 2 And SinData(k, 9) = Val(TairyokuKabeSen2X(j, 0)) Then
                                     btv = SinData(k, 18)
@@ -427,6 +428,7 @@ Partial Public Class insatu
                     '任意軸名優先
                     If maincad.任意軸名ToolStripMenuItem.Checked = True Then
                         If Val(TairyokuKabeSen2Y(j, 0)) > 0 Then
+                            btv = ""
                             For k = 1 To SinCount
                                 If SinData(k, 0) = 1 And SinData(k, 9) = Val(TairyokuKabeSen2Y(j, 0)) Then
                                     btv = SinData(k, 18)
