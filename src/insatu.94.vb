@@ -191,6 +191,7 @@ Partial Public Class insatu
                     ' and any other value goes through JikumeiHenko.
                     If maincad.任意軸名ToolStripMenuItem.Checked = True Then
                         If Val(ma.mh.TairyokuKabeSen1X(j0, 0)) > 0 Then
+                            btv = ""
                             ' The scan keeps the last SinData row of kind 2 whose column 9 equals
                             ' the line number. The X table pairs with kind 2, JikumeiHoko 2 and
                             ' YJikumei; the Y table pairs with kind 1, JikumeiHoko 1 and XJikumei.
@@ -348,6 +349,7 @@ Partial Public Class insatu
                     If maincad.任意軸名ToolStripMenuItem.Checked = True Then
 
                         If Val(ma.mh.TairyokuKabeSen1Y(j0, 0)) > 0 Then
+                            btv = ""
                             For j1 = 1 To ma.mh.SinCount
                                 If ma.mh.SinData(j1, 0) = 1 And ma.mh.SinData(j1, 9) = Val(ma.mh.TairyokuKabeSen1Y(j0, 0)) Then
                                     btv = ma.mh.SinData(j1, 18)
