@@ -170,6 +170,7 @@ Partial Public Class insatu
                     ' YJikumei. Y rows use type 1 and XJikumei.
                     If My.Forms.maincad.任意軸名ToolStripMenuItem.Checked = True Then
                         If Val(mh.YukaBairituKeisan2X(ad, 0)) > 0 Then
+                            btv = ""
                             For ae = 1 To mh.SinCount
                                 ' If more than one SinData row matches, the last match wins.
                                 If mh.SinData(ae, 0) = 2 And mh.SinData(ae, 9) = Val(mh.YukaBairituKeisan2X(ad, 0)) Then btv = mh.SinData(ae, 18)
@@ -356,6 +357,7 @@ Partial Public Class insatu
                 If mh.YukaBairituKeisan2Y(ad, 1) = (Val(ListBox1.Items(ac).ToString) - 500000) / 10 Then
                     If My.Forms.maincad.任意軸名ToolStripMenuItem.Checked Then
                         If Val(mh.YukaBairituKeisan2Y(ad, 0)) > 0 Then
+                            btv = ""
                             For ae = 1 To mh.SinCount
                                 If mh.SinData(ae, 0) = 1 And mh.SinData(ae, 9) = Val(mh.YukaBairituKeisan2Y(ad, 0)) Then btv = mh.SinData(ae, 18)
                             Next
