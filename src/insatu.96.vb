@@ -229,6 +229,7 @@ lb_lb3:
                     ' matches gives the name. A non-positive axis value prints blank.
                     If maincad.任意軸名ToolStripMenuItem.Checked = True Then
                         If Val(mh.YukaBairituKeisan1X(i, 0)) > 0 Then
+                            btv = ""
                             For j = 1 To mh.SinCount
                                 If mh.SinData(j, 0) = 2 And mh.SinData(j, 9) = Val(mh.YukaBairituKeisan1X(i, 0)) Then
                                     btv = mh.SinData(j, 18)
@@ -415,6 +416,7 @@ lb_lb4:
                     ' setting and JikumeiHoko 1.
                     If maincad.任意軸名ToolStripMenuItem.Checked = True Then
                         If Val(mh.YukaBairituKeisan1Y(i, 0)) > 0 Then
+                            btv = ""
                             For j = 1 To mh.SinCount
                                 If mh.SinData(j, 0) = 1 And mh.SinData(j, 9) = Val(mh.YukaBairituKeisan1Y(i, 0)) Then
                                     btv = mh.SinData(j, 18)
