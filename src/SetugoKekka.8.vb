@@ -115,7 +115,7 @@ Partial Public Class SetugoKekka
                                 End If
                             Else
                                 If Val(ma.mh.SetugoKekka1(x + 2, y + 2)) = 0 Or _
-                                    Val(ma.mh.SetugoKekka1(x + 2, y + 2)) < Val(ma.mh.KenkokuSetugo1(pcount, 11)) Then
+                                    Val(ma.mh.SetugoKekka1(x + 2, y + 2)) < Val(ma.mh.KenkokuSetugo1(pcount, 23)) Then
                                     ' A nonzero column 23 is stored as given, without rounding,
                                     ' and its label comes from column 26.
                                     ma.mh.SetugoKekka1(x + 2, y + 2) = ma.mh.KenkokuSetugo1(pcount, 23)
