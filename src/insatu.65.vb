@@ -110,9 +110,8 @@ RowFound:
                         End If
                         'no.14=1.hizuke wo hano keikan ni suru baai
                     Else
-                        If (Val(SetugoKekka1(Row, j + 2)) = 0) Or (Val(SetugoKekka1(Row, j + 2)) < Val(KenkokuSetugo1(i + 1, 11))) Then
-                            ' The test reads column 11, but column 23 is stored as it is, without
-                            ' rounding.
+                        If (Val(SetugoKekka1(Row, j + 2)) = 0) Or (Val(SetugoKekka1(Row, j + 2)) < Val(KenkokuSetugo1(i + 1, 23))) Then
+                            ' A nonzero column 23 is stored as it is, without rounding.
                             SetugoKekka1(Row, j + 2) = KenkokuSetugo1(i + 1, 23)    '表２の計算結果にno.23 = 設定値６の値を入力
                             If Val(SetugoKekka1(Row, j + 2)) < Val(NchiNyuroku1(Row - 1, j + 1)) And Val(NchiNyuroku1(Row - 1, j + 1)) > 0 Then
                                 Hyo3Kekka1(Row, j + 2) = ml.mao() & KanaNyuroku1(Row - 1, j + 1)
