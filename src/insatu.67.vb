@@ -78,7 +78,7 @@ Partial Public Class insatu
                                     End If
                                 End If
                             Else
-                                If Val(mh.SetugoKekka1(Yoko + 2, Tate + 2)) = 0 Or Val(mh.SetugoKekka1(Yoko + 2, Tate + 2)) < Val(mh.KenkokuSetugo1(Kc, 11)) Then
+                                If Val(mh.SetugoKekka1(Yoko + 2, Tate + 2)) = 0 Or Val(mh.SetugoKekka1(Yoko + 2, Tate + 2)) < Val(mh.KenkokuSetugo1(Kc, 23)) Then
                                     mh.SetugoKekka1(Yoko + 2, Tate + 2) = mh.KenkokuSetugo1(Kc, 23)
                                     If Val(mh.SetugoKekka1(Yoko + 2, Tate + 2)) < Val(mh.NchiNyuroku1(Yoko + 1, Tate + 1)) And Val(mh.NchiNyuroku1(Yoko + 1, Tate + 1)) > 0 Then
                                         mh.Hyo3Kekka1(Yoko + 2, Tate + 2) = ml.mao() & mh.KanaNyuroku1(Yoko + 1, Tate + 1)
