@@ -191,7 +191,7 @@ Partial Public Class betakiso
 
         For i = 0 To 9
 
-            If Beta基礎梁(bjl, 12) = ml.mxc And Val(Beta水平荷重(63)) > 0 And Val(Beta基礎梁(i, 14)) > 0 And Val(Beta水平荷重(63)) <> Val(Beta基礎梁(i, 14)) Then
+            If Beta基礎梁(i, 12) = ml.mxc And Val(Beta水平荷重(63)) > 0 And Val(Beta基礎梁(i, 14)) > 0 And Val(Beta水平荷重(63)) <> Val(Beta基礎梁(i, 14)) Then
                 If MessageBox.Show(ml.msg基礎梁水平荷重確認, ml.kfm, MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.OK Then Exit Sub
                 Exit For
             End If
