@@ -342,6 +342,7 @@ Partial Public Class maincad
                 Exit Sub
             End If
 
+            PrintDocument1.DefaultPageSettings.PaperSize = 用紙選択List.SelectedItem
             ishx = 0
             ishy = 0
             ' PrintableArea is in hundredths of an inch, and × 0.254 turns it into millimetres: 25
@@ -365,6 +366,7 @@ Partial Public Class maincad
                 Exit Sub
             End If
 
+            PrintDocument1.DefaultPageSettings.PaperSize = 用紙選択List.SelectedItem
             ishx = 0
             ishy = 0
             ishx = Math.Round(PrintDocument1.DefaultPageSettings.PrintableArea.X * 0.254, 0)
@@ -410,6 +412,8 @@ Partial Public Class maincad
             PrintPreviewDialog1.ShowInTaskbar = True
 
             PrintPreviewDialog1.ShowDialog()
+        Else
+            PrintDocument1.Print()
         End If
 
         Exit Sub
