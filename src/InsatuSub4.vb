@@ -20,6 +20,7 @@ Partial Public Class insatu
         Dim sa As SizeF
         Dim hantei As String = ""
         Dim wariai As Single = 0
+        Dim upperWallCount As Integer = 0
         Dim i, j As Integer
 
         ' Any run-time error from here on jumps to ErrHandler, including one from a late-bound
@@ -2063,6 +2064,7 @@ Partial Public Class insatu
                     bsq = bsq + 1
                 End If
             Next
+            upperWallCount = bsq
 
             If bsq = 0 Then
                 btv = ma.ml.mrf()
@@ -2140,9 +2142,8 @@ Partial Public Class insatu
         aa.DrawLine(pen, ma.mh.PLeft + 126, bqz, ma.mh.PLeft + 126, bqx)
 
         ' The footnote prints when any of the four Seino_JUNKabeRyo…15 values is nonzero, or when
-        ' bsq is nonzero. At this point bsq holds only the index-1 count, because it was reset
-        ' before the second loop, so the index-2 count no longer decides this.
-        If ma.mh.Seino_JUNKabeRyoX15(1) = 0 And ma.mh.Seino_JUNKabeRyoX15(2) = 0 And ma.mh.Seino_JUNKabeRyoY15(1) = 0 And ma.mh.Seino_JUNKabeRyoY15(2) = 0 And bsq = 0 Then Return
+        ' the index-1 count in bsq or the index-2 count kept in upperWallCount is nonzero.
+        If ma.mh.Seino_JUNKabeRyoX15(1) = 0 And ma.mh.Seino_JUNKabeRyoX15(2) = 0 And ma.mh.Seino_JUNKabeRyoY15(1) = 0 And ma.mh.Seino_JUNKabeRyoY15(2) = 0 And bsq = 0 And upperWallCount = 0 Then Return
 
         V = 7
         fnt = New Font(ma.mh.InsatuFont, V, FontStyle.Regular)
