@@ -73,7 +73,7 @@ hh110:
                 ' The index found in Combo給紙 is applied to 給紙SUBList, so both lists must hold the
                 ' same trays in the same order; 給紙SUBList.SelectedItem later becomes the
                 ' PaperSource of all three documents.
-                If InStr(Combo給紙.Items(sin).ToString, mh.Pinsatu2) > 0 Then
+                If sin = Combo給紙.SelectedIndex Then
                     給紙SUBList.SelectedIndex = sin
                     GoTo hh111
                 End If
