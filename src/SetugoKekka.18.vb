@@ -321,9 +321,9 @@ Partial Public Class SetugoKekka
             Next
 
 
-            ' Up to 51 rows can be filled, but Kacount never goes above 32.
-            If ListBox4.Items.Count > 32 Then
-                Kacount = 32
+            ' Up to 51 rows can be filled, and Kacount is capped at 51.
+            If ListBox4.Items.Count > 51 Then
+                Kacount = 51
             Else
                 Kacount = ListBox4.Items.Count
             End If
