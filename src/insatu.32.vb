@@ -130,17 +130,17 @@ Partial Public Class insatu
                         '*****************'
                         Dim Box2 As Rectangle
                         ' For a vertical segment, draws a 150-wide outline centred on x. Box2
-                        ' starts at y1 with height |y1 - y2|, so it covers the segment only when
-                        ' y1 is the smaller y. The same holds for x1 in the horizontal branch.
+                        ' starts at the smaller y with height |y1 - y2|, so it covers the segment
+                        ' whichever end comes first. The horizontal branch starts at the smaller x.
                         If mh.CadData(kai, 1) = mh.CadData(kai, 3) Then
                             Box2.X = Val(mh.CadData(kai, 1)) - 75
-                            Box2.Y = Val(mh.CadData(kai, 2))
+                            Box2.Y = Math.Min(Val(mh.CadData(kai, 2)), Val(mh.CadData(kai, 4)))
                             Box2.Width = 150
                             Box2.Height = Int(Math.Abs(Val(mh.CadData(kai, 2)) - Val(mh.CadData(kai, 4))))
                             g.DrawRectangle(myPen, Box2)
 
                         ElseIf mh.CadData(kai, 2) = mh.CadData(kai, 4) Then
-                            Box2.X = Val(mh.CadData(kai, 1))
+                            Box2.X = Math.Min(Val(mh.CadData(kai, 1)), Val(mh.CadData(kai, 3)))
                             Box2.Y = Val(mh.CadData(kai, 2)) - 75
                             Box2.Width = Int(Math.Abs(Val(mh.CadData(kai, 1)) - Val(mh.CadData(kai, 3))))
                             Box2.Height = 150
