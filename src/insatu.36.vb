@@ -300,13 +300,13 @@ Partial Public Class insatu
                         If CadData(I, 1) = CadData(I, 3) Then
                             Dim point1 As New Rectangle
                             point1.X = CInt(Val(CadData(I, 1)) - 75)
-                            point1.Y = CInt(Val(CadData(I, 2)))
+                            point1.Y = CInt(Math.Min(Val(CadData(I, 2)), Val(CadData(I, 4))))
                             point1.Width = 150
                             point1.Height = CInt(Int(Math.Abs(Val(CadData(I, 2)) - Val(CadData(I, 4)))))
                             aa.DrawRectangle(Pen, point1)
                         ElseIf CadData(I, 2) = CadData(I, 4) Then
                             Dim point1 As New Rectangle
-                            point1.X = CInt(Val(CadData(I, 1)))
+                            point1.X = CInt(Math.Min(Val(CadData(I, 1)), Val(CadData(I, 3))))
                             point1.Y = CInt(Val(CadData(I, 2)) - 75)
                             point1.Width = CInt(Int(Math.Abs(Val(CadData(I, 1)) - Val(CadData(I, 3)))))
                             point1.Height = 150
