@@ -462,7 +462,7 @@ JUChk1:
                 If mh.CadData(ipj, 1) = mh.CadData(ipj, 3) Then ' X軸線が同じ（ｙのみ）
 
                     BT.X = Int(Val(mh.CadData(ipj, 1))) - 75
-                    BT.Y = Int(Val(mh.CadData(ipj, 2)))
+                    BT.Y = Int(Math.Min(Val(mh.CadData(ipj, 2)), Val(mh.CadData(ipj, 4))))
                     BT.Width = 150
                     BT.Height = Int(Math.Abs(Val(mh.CadData(ipj, 2)) - Val(mh.CadData(ipj, 4))))
 
@@ -470,7 +470,7 @@ JUChk1:
 
                 ElseIf mh.CadData(ipj, 2) = mh.CadData(ipj, 4) Then ' Y軸線が同じ（Xのみ）
 
-                    BT.X = Int(Val(mh.CadData(ipj, 1)))
+                    BT.X = Int(Math.Min(Val(mh.CadData(ipj, 1)), Val(mh.CadData(ipj, 3))))
                     BT.Y = Int(Val(mh.CadData(ipj, 2))) - 75
                     BT.Width = Int(Math.Abs(Val(mh.CadData(ipj, 1)) - Val(mh.CadData(ipj, 3))))
                     BT.Height = 150
