@@ -109,14 +109,14 @@ Partial Public Class maincad
 
                             If mh.CadData(i, 1) = mh.CadData(i, 3) Then
                                 ' The rectangle is 150 wide, centred on the wall line, and starts
-                                ' at the y of the first end.
+                                ' at the smaller y of the two ends.
                                 rec.X = Int(Val(mh.CadData(i, 1))) - 75
-                                rec.Y = Int(Val(mh.CadData(i, 2)))
+                                rec.Y = Int(Math.Min(Val(mh.CadData(i, 2)), Val(mh.CadData(i, 4))))
                                 rec.Width = 150
                                 rec.Height = Int(Math.Abs(Val(mh.CadData(i, 2)) - Val(mh.CadData(i, 4))))
                                 iny.DrawRectangle(pn, rec)
                             ElseIf mh.CadData(i, 2) = mh.CadData(i, 4) Then
-                                rec.X = Int(Val(mh.CadData(i, 1)))
+                                rec.X = Int(Math.Min(Val(mh.CadData(i, 1)), Val(mh.CadData(i, 3))))
                                 rec.Y = Int(Val(mh.CadData(i, 2))) - 75
                                 rec.Width = Int(Math.Abs(Val(mh.CadData(i, 1)) - Val(mh.CadData(i, 3))))
                                 rec.Height = 150
@@ -162,12 +162,12 @@ Partial Public Class maincad
 
                             If mh.CadData(i, 1) = mh.CadData(i, 3) Then
                                 rec.X = Int(Val(mh.CadData(i, 1))) - 75
-                                rec.Y = Int(Val(mh.CadData(i, 2)))
+                                rec.Y = Int(Math.Min(Val(mh.CadData(i, 2)), Val(mh.CadData(i, 4))))
                                 rec.Width = 150
                                 rec.Height = Int(Math.Abs(Val(mh.CadData(i, 2)) - Val(mh.CadData(i, 4))))
                                 iny.DrawRectangle(pn, rec)
                             ElseIf mh.CadData(i, 2) = mh.CadData(i, 4) Then
-                                rec.X = Int(Val(mh.CadData(i, 1)))
+                                rec.X = Int(Math.Min(Val(mh.CadData(i, 1)), Val(mh.CadData(i, 3))))
                                 rec.Y = Int(Val(mh.CadData(i, 2))) - 75
                                 rec.Width = Int(Math.Abs(Val(mh.CadData(i, 1)) - Val(mh.CadData(i, 3))))
                                 rec.Height = 150
