@@ -168,13 +168,13 @@ Partial Public Class maincad
                     pen.Width = 40
                     If mh.CadData(k, 1) = mh.CadData(k, 3) Then
                         Myrec.X = Int(Val(mh.CadData(k, 1))) - 75
-                        Myrec.Y = Int(Val(mh.CadData(k, 2)))
+                        Myrec.Y = Int(Math.Min(Val(mh.CadData(k, 2)), Val(mh.CadData(k, 4))))
                         Myrec.Width = 150
                         Myrec.Height = Int(Math.Abs(Val(mh.CadData(k, 2)) - Val(mh.CadData(k, 4))))
                         iny.DrawRectangle(pen, Myrec)
                     Else
                         If mh.CadData(k, 2) = mh.CadData(k, 4) Then
-                            Myrec.X = Int(Val(mh.CadData(k, 1)))
+                            Myrec.X = Int(Math.Min(Val(mh.CadData(k, 1)), Val(mh.CadData(k, 3))))
                             Myrec.Y = Int(Val(mh.CadData(k, 2))) - 75
                             Myrec.Width = Int(Math.Abs(Val(mh.CadData(k, 1)) - Val(mh.CadData(k, 3))))
                             Myrec.Height = 150
