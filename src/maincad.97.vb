@@ -23,18 +23,18 @@ Partial Public Class maincad
                     a.Width = 40
                     If mh.CadData(is1, 8) = mh.Kaisu And mh.CadData(is1, 0) = 4 Then '線分か？
                         ' Equal x coordinates give a 150-wide outline centered on the line,
-                        ' running from y1 for the length of the segment.
+                        ' running from the smaller y for the length of the segment.
                         If mh.CadData(is1, 1) = mh.CadData(is1, 3) Then '横
                             r.X = Int(Val(mh.CadData(is1, 1))) - 75
-                            r.Y = Int(Val(mh.CadData(is1, 2)))
+                            r.Y = Int(Math.Min(Val(mh.CadData(is1, 2)), Val(mh.CadData(is1, 4))))
                             r.Width = 150
                             r.Height = Int(Math.Abs(Val(mh.CadData(is1, 2)) - Val(mh.CadData(is1, 4))))
                             iny.DrawRectangle(a, r)
                         Else
                             ' Equal y coordinates give a 150-tall outline centered on the line,
-                            ' running from x1.
+                            ' running from the smaller x.
                             If mh.CadData(is1, 2) = mh.CadData(is1, 4) Then '縦
-                                r.X = Int(Val(mh.CadData(is1, 1)))
+                                r.X = Int(Math.Min(Val(mh.CadData(is1, 1)), Val(mh.CadData(is1, 3))))
                                 r.Y = Int(Val(mh.CadData(is1, 2))) - 75
                                 r.Width = Int(Math.Abs(Val(mh.CadData(is1, 1)) - Val(mh.CadData(is1, 3))))
                                 r.Height = 150
@@ -171,13 +171,13 @@ Partial Public Class maincad
                     If mh.CadData(is1, 8) = kA And mh.CadData(is1, 0) = 4 Then '線分か？
                         If mh.CadData(is1, 1) = mh.CadData(is1, 3) Then '横
                             r.X = Int(Val(mh.CadData(is1, 1))) - 75
-                            r.Y = Int(Val(mh.CadData(is1, 2)))
+                            r.Y = Int(Math.Min(Val(mh.CadData(is1, 2)), Val(mh.CadData(is1, 4))))
                             r.Width = 150
                             r.Height = Int(Math.Abs(Val(mh.CadData(is1, 2)) - Val(mh.CadData(is1, 4))))
                             iny.DrawRectangle(a, r)
                         Else
                             If mh.CadData(is1, 2) = mh.CadData(is1, 4) Then '縦
-                                r.X = Int(Val(mh.CadData(is1, 1)))
+                                r.X = Int(Math.Min(Val(mh.CadData(is1, 1)), Val(mh.CadData(is1, 3))))
                                 r.Y = Int(Val(mh.CadData(is1, 2))) - 75
                                 r.Width = Int(Math.Abs(Val(mh.CadData(is1, 1)) - Val(mh.CadData(is1, 3))))
                                 r.Height = 150
