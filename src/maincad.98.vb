@@ -26,12 +26,12 @@ Partial Public Class maincad
                 If mh.CadData(i, 8) = mh.Kaisu - 1 And mh.CadData(i, 0) = 4 Then
                     If mh.CadData(i, 1) = mh.CadData(i, 3) Then
                         ka.X = Int(Val(mh.CadData(i, 1))) - 75
-                        ka.Y = Int(Val(mh.CadData(i, 2)))
+                        ka.Y = Int(Math.Min(Val(mh.CadData(i, 2)), Val(mh.CadData(i, 4))))
                         ka.Width = 150
                         ka.Height = Int(Math.Abs(Val(mh.CadData(i, 2)) - Val(mh.CadData(i, 4))))
                         iny.DrawRectangle(iP, ka)
                     ElseIf mh.CadData(i, 2) = mh.CadData(i, 4) Then
-                        ka.X = Int(Val(mh.CadData(i, 1)))
+                        ka.X = Int(Math.Min(Val(mh.CadData(i, 1)), Val(mh.CadData(i, 3))))
                         ka.Y = Int(Val(mh.CadData(i, 2))) - 75
                         ka.Width = Int(Math.Abs(Val(mh.CadData(i, 1)) - Val(mh.CadData(i, 3))))
                         ka.Height = 150
@@ -143,12 +143,12 @@ Partial Public Class maincad
                     End If
                     If mh.CadData(i, 1) = mh.CadData(i, 3) Then
                         ka.X = Int(Val(mh.CadData(i, 1))) - 75
-                        ka.Y = Int(Val(mh.CadData(i, 2)))
+                        ka.Y = Int(Math.Min(Val(mh.CadData(i, 2)), Val(mh.CadData(i, 4))))
                         ka.Width = 150
                         ka.Height = Int(Math.Abs(Val(mh.CadData(i, 2)) - Val(mh.CadData(i, 4))))
                         iny.DrawRectangle(iP, ka)
                     ElseIf mh.CadData(i, 2) = mh.CadData(i, 4) Then
-                        ka.X = Int(Val(mh.CadData(i, 1)))
+                        ka.X = Int(Math.Min(Val(mh.CadData(i, 1)), Val(mh.CadData(i, 3))))
                         ka.Y = Int(Val(mh.CadData(i, 2))) - 75
                         ka.Width = Int(Math.Abs(Val(mh.CadData(i, 1)) - Val(mh.CadData(i, 3))))
                         ka.Height = 150
