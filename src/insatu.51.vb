@@ -205,10 +205,14 @@ Partial Public Class insatu
             For i As Integer = 1 To mh.SinCount
                 If mh.SinData(i, 0) = 1 Then
                     If Checkカラー印刷.Checked Then
-                        ' In colour mode the brush changes only for codes 9 and 2. Other codes
-                        ' keep the previous label's brush, which is black before any change.
-                        If mh.SinData(i, 7) = 9 Then kafd = New SolidBrush(ColorTranslator.FromOle(RGB(0, 125, 0)))
-                        If mh.SinData(i, 7) = 2 Then kafd = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
+                        ' In colour mode code 9 prints green, code 2 red and any other code black.
+                        If mh.SinData(i, 7) = 9 Then
+                            kafd = New SolidBrush(ColorTranslator.FromOle(RGB(0, 125, 0)))
+                        ElseIf mh.SinData(i, 7) = 2 Then
+                            kafd = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
+                        Else
+                            kafd = New SolidBrush(Color.Black)
+                        End If
                     Else
                         kafd = New SolidBrush(Color.Black)
                     End If
@@ -251,8 +255,13 @@ Partial Public Class insatu
             For i As Integer = 1 To mh.SinCount
                 If mh.SinData(i, 0) = 2 Then
                     If Checkカラー印刷.Checked Then
-                        If mh.SinData(i, 7) = 9 Then kafd = New SolidBrush(ColorTranslator.FromOle(RGB(0, 125, 0)))
-                        If mh.SinData(i, 7) = 2 Then kafd = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
+                        If mh.SinData(i, 7) = 9 Then
+                            kafd = New SolidBrush(ColorTranslator.FromOle(RGB(0, 125, 0)))
+                        ElseIf mh.SinData(i, 7) = 2 Then
+                            kafd = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
+                        Else
+                            kafd = New SolidBrush(Color.Black)
+                        End If
                     Else
                         kafd = New SolidBrush(Color.Black)
                     End If
