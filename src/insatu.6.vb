@@ -581,7 +581,7 @@ Partial Public Class insatu
                     pY = ck + 6 - strsize.Height / 2
                     aa.DrawString(textstr, font1, System.Drawing.Brushes.Black, PX, pY)
                 ElseIf Val(mh.KabeYoso(i, 9)) = 1 And Val(mh.KabeYoso(i, 6)) < Val(mh.KabeYoso(i, 13)) And mh.Nchi50upChk = True Then
-                    textstr = Format(mh.KabeYoso(i, 6), ml.kfa())
+                    textstr = Format(Val(mh.KabeYoso(i, 6)), ml.kfa())
                     strsize = aa.MeasureString(textstr, font1, 5000, sf)
                     PX = mh.PLeft + 27.5 - strsize.Width / 2
                     pY = ck - strsize.Height / 2
@@ -697,7 +697,7 @@ Partial Public Class insatu
             End If
 
             If Val(mh.KabeYoso(i, 5)) > 0 Then
-                textstr = Format(mh.KabeYoso(i, 5), ml.kfa())
+                textstr = Format(Val(mh.KabeYoso(i, 5)), ml.kfa())
                 If Val(mh.KabeYoso(i, 9)) = 1 And Val(mh.KabeYoso(i, 12)) > 0 Then
                     textstr = textstr + ml.oim() + Format(Val(mh.KabeYoso(i, 12)), ml.kfa()) + ml.lpw()
                 End If
