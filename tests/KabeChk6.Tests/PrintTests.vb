@@ -98,6 +98,28 @@ Public Class PrintTests
            End Sub)
     End Sub
 
+    ' The floor-factor box alone (性能床倍率, no page of its own), the contents page unticked: the set
+    ' ends after it. A dispatcher that loops is moved on to the set's end after 20 s.
+    <Fact>
+    Public Sub FloorFactorAloneEndsTheSet()
+        Ui(Sub()
+               Dim p = Opened()
+               p.Check目次印刷.Checked = False
+               Try
+                   p.Check性能床倍率.Checked = True   ' its handler compares the box's Tag (hidden) after the box is set
+               Catch ex As InvalidCastException
+               End Try
+               Dim stuck = False
+               Using watchdog As New Threading.Timer(Sub(state)
+                                                         stuck = True
+                                                         SetField(p, "表紙印刷順", 20)
+                                                     End Sub, Nothing, 20000, Threading.Timeout.Infinite)
+                   Assert.Equal({20}, Pages(p.PrintDocument1, p, New PreviewPrintController()))
+               End Using
+               Assert.False(stuck)
+           End Sub)
+    End Sub
+
     ' The preview's print button prints the document the set handed over (PrintDocument4) to the
     ' default printer, a CUPS PDF queue (.ci/run sets it up).
     <Fact>

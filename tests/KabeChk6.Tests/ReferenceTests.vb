@@ -39,8 +39,10 @@ Public Class ReferenceTests
                Assert.Equal(15, k.ListBox3.Items.Count)
                Assert.True(k.Radio階高3.Checked)   ' the 2900 storey height's band
                Assert.False(f.main_bord.Enabled)
-               k.Close()   ' refused until the table is set
+               k.Close()   ' refused until the table is set: the main window stays locked
                Assert.True(k.Visible)
+               Assert.False(f.main_bord.Enabled)
+               Assert.True(mh.SankoFormChk)
            End Sub)
         Settle()
         Ui(Sub()

@@ -91,6 +91,9 @@ Public Class WeightPrintTests
                    b.Text水平建物h0.Text = "0.5" : b.Text水平建物h1.Text = "0.1"
                    b.Text水平建物h2.Text = "2.9" : b.Text水平建物h4.Text = "1"
                    b.Button高さ設定.PerformClick()
+                   ' The exposed areas: (h2 / 2 + h4) * L11 = 2.45 * 3 and, roof type 1, (h2 / 2 + h4 / 2) * L12 = 1.95 * 4.
+                   Assert.Equal(7.35, Val(b.Text風圧軒張見付面積.Text), 3)
+                   Assert.Equal(7.8, Val(b.Text風圧軒桁見付面積.Text), 3)
                    b.Text地震軒Qe.Text = "10"
                    b.Button地震時計算.PerformClick()
                    ' Z1 = 3 * 4^2 / 6 = 8, Z2 = 4 * 3^2 / 6 = 6; M = Qe * (0.5+0.1+2.9) = 35.
@@ -98,6 +101,19 @@ Public Class WeightPrintTests
                    ' Wh = M / Z rounded up to 0.01: 35/8 = 4.375 -> 4.38, 35/6 = 5.833 -> 5.84.
                    Assert.Equal(4.38, Val(b.Label地震張Whe1.Text), 3)
                    Assert.Equal(5.84, Val(b.Label地震桁Whe2.Text), 3)
+                   ' A footing beam fixed at one end, building on one side: span 4, w 5, a 1, p1 + p2 = 10.
+                   ' The end shears 10 * 249 / 128 and 10 * 135 / 128 carry the load 10 * (4 - 1).
+                   b.Radio基礎梁支持2.Checked = True : b.Radio基礎梁状態D.Checked = True
+                   b.Text基礎梁寸法.Text = "4" : b.Text基礎梁荷重w1.Text = "5"
+                   b.Text基礎梁寸法a1.Text = "1" : b.Text基礎梁寸法a2.Text = "1"
+                   b.Text基礎梁符号.Text = "FG1" : b.Text基礎梁巾.Text = "150" : b.Text基礎梁高.Text = "600"
+                   Invoke(b, "Button基礎梁応力計算_Click", b.Button基礎梁応力計算, EventArgs.Empty)
+                   Assert.Equal(19.46, Val(b.Label基礎梁QLa.Text), 3)
+                   Assert.Equal(10.55, Val(b.Label基礎梁QLb.Text), 3)
+                   ' A slab thickness typed as 0 is refused with the blank one's message, not divided by.
+                   b.Textスラブ断面符号.Text = "S1" : b.Textスラブ断面短辺長.Text = "3000" : b.Textスラブ断面長辺長.Text = "3000"
+                   b.Textスラブ断面厚.Text = "0"
+                   Invoke(b, "ButtondL計算_Click", b.ButtondL計算, EventArgs.Empty)
                Finally
                    ' Its close asks OK/Cancel, and Mono's message box buttons carry no DialogResult
                    ' for Harness.Answer to pick (it closes the box: Cancel). Dispose it instead and
