@@ -64,9 +64,10 @@ Partial Public Class insatu
         If ma.mh.JikuHyoji = 1 Then
             If maincad.任意軸名ToolStripMenuItem.Checked Then
                 If Val(ma.mh.YTori) > 0 Then
+                    btv = ma.ml.sqi()
                     For i = 1 To ma.mh.SinCount
                         ' The loop does not stop at a match, so the last matching row sets the
-                        ' name. If no row matches, btv is left unchanged.
+                        ' name. If no row matches, btv has no name, as for axis 0.
                         If ma.mh.SinData(i, 0) = 2 And ma.mh.SinData(i, 9) = Val(ma.mh.YTori) Then
                             btv = ma.mh.SinData(i, 18) & ma.ml.sqi()
                         End If
@@ -96,6 +97,7 @@ Partial Public Class insatu
         ElseIf ma.mh.JikuHyoji = 2 Then
             If maincad.任意軸名ToolStripMenuItem.Checked Then
                 If Val(ma.mh.XTori) > 0 Then
+                    btv = ma.ml.sqi()
                     For i = 1 To ma.mh.SinCount
                         If ma.mh.SinData(i, 0) = 1 And ma.mh.SinData(i, 9) = Val(ma.mh.XTori) Then
                             btv = ma.mh.SinData(i, 18) & ma.ml.sqi()
