@@ -61,6 +61,7 @@ Partial Class insatu
         End If
 
         sz = 8
+        gothicFont.Dispose()
         gothicFont = New System.Drawing.Font(ma.mh.InsatuFont, sz, System.Drawing.FontStyle.Regular)
         saEffectSString = ma.mh.PLeft
         ' Only bto exactly 1.4 counts as A3; any other value uses the A4 header positions, 5 mm
@@ -117,6 +118,7 @@ Partial Class insatu
         ' (A3) or 105 (A4). For example, a mark 100 mm wide starts at x = 155 on A3.
         If (bto = 1.4) Then
             sz = 72
+            gothicFont.Dispose()
             gothicFont = New Font(ma.ml.Ό, sz, FontStyle.Bold)
             btw = ma.ml.sng
             textSize = g.MeasureString(btw, gothicFont, 5000, strFormat)
@@ -139,6 +141,7 @@ Partial Class insatu
             g.DrawString(btw, gothicFont, System.Drawing.Brushes.Gray, saEffectSString, saEffectSString1)
         Else
             sz = 72
+            gothicFont.Dispose()
             gothicFont = New Font(ma.ml.Ό, sz, FontStyle.Bold)
             btw = ma.ml.nsq
             textSize = g.MeasureString(btw, gothicFont, 5000, strFormat)
@@ -161,6 +164,7 @@ Partial Class insatu
         End If
 
         sz = 10.5
+        gothicFont.Dispose()
         gothicFont = New System.Drawing.Font(ma.mh.InsatuFont, sz, System.Drawing.FontStyle.Regular)
         If Checkページ印刷.Checked Then
             ' For these pages the counter jumps forward to the stored page value when that is
@@ -213,6 +217,9 @@ Partial Class insatu
                 g.DrawString(btv, gothicFont, System.Drawing.Brushes.Black, saEffectSString, saEffectSString1)
             End If
         End If
+        gothicFont.Dispose()
+        blackPen.Dispose()
+        blackBrush.Dispose()
 
     End Sub
 
