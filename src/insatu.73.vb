@@ -67,6 +67,7 @@ Partial Public Class insatu
         End If
 
         ac = 8 '印刷フォントサイズの指定
+        ab.Dispose()
         ab = New Font(ma.mh.InsatuFont, ac, FontStyle.Regular) '使用するフォントの指定
 
         af = ma.mh.PLeft
@@ -119,6 +120,7 @@ Partial Public Class insatu
         ' x 205 here or 105 below.
         If bto = 1.4 Then
             ac = 72 '印刷フォントサイズの指定
+            ab.Dispose()
             ab = New Font(ma.ml.Ό(), ac, FontStyle.Bold)
             btw = ma.ml.sng() '№文字
             ai = aa.MeasureString(btw, ab, 5000, ah)
@@ -140,6 +142,7 @@ Partial Public Class insatu
             aa.DrawString(btw, ab, Brushes.Gray, af, ag)
         Else
             ac = 72 '印刷フォントサイズの指定
+            ab.Dispose()
             ab = New Font(ma.ml.Ό(), ac, FontStyle.Bold)
             btw = ma.ml.nsq() '№文字
             ai = aa.MeasureString(btw, ab, 5000, ah)
@@ -162,6 +165,7 @@ Partial Public Class insatu
         End If
 
         ac = 10.5 '印刷フォントサイズの指定
+        ab.Dispose()
         ab = New Font(ma.mh.InsatuFont, ac, FontStyle.Regular) '使用するフォントの指定
         If Checkページ印刷.Checked Then
             ' A section start jumps the counter to that section's stored number, but only forward:
@@ -222,5 +226,8 @@ Partial Public Class insatu
             End If
         End If
 
+        ab.Dispose()
+        ad.Dispose()
+        ae.Dispose()
     End Sub
 End Class
