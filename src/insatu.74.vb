@@ -34,6 +34,7 @@ Partial Public Class insatu
         X_ = 0
 
         SizeMojiOrg = 12
+        CHKFont.Dispose()
         CHKFont = New Font(mh.InsatuFont, SizeMojiOrg, FontStyle.Regular)
 
         bpq = ml.Οы
@@ -45,6 +46,7 @@ Partial Public Class insatu
         oG6.DrawString(bpq, CHKFont, Brushes.Black, TextX, TextY)
 
         SizeMojiOrg = 7
+        CHKFont.Dispose()
         CHKFont = New Font(mh.InsatuFont, SizeMojiOrg, FontStyle.Regular)
 
         If Check軸組斜め方向.Enabled Then
@@ -65,6 +67,7 @@ Partial Public Class insatu
         oG6.DrawString(bpq, CHKFont, Brushes.Black, TextX, TextY)
 
         SizeMojiOrg = 9
+        CHKFont.Dispose()
         CHKFont = New Font(mh.InsatuFont, SizeMojiOrg, FontStyle.Regular)
         bpr = mh.PTop + 6
 
@@ -261,6 +264,7 @@ TextPass:
 
         Pen0.Width = 0.1
         SizeMojiOrg = 9 * SizeLast
+        CHKFont.Dispose()
         CHKFont = New Font(mh.InsatuFont, SizeMojiOrg, FontStyle.Regular)
 
         ' Shading is filled before the marks, lines and text so that it does not cover them.
@@ -422,6 +426,7 @@ SkipSetugo2:
                     ' The number after the first character of the axis text is matched against
                     ' SinData column 9 for entries of kind 1. The last match wins.
                     If Val(Mid(mh.SetugoKekka1(K3 + 1, 1), 2)) > 0 Then
+                        bpq = ""
                         For CHKc = 1 To mh.SinCount
                             If mh.SinData(CHKc, 0) = 1 And mh.SinData(CHKc, 9) = Val(Mid(mh.SetugoKekka1(K3 + 1, 1), 2)) Then
                                 bpq = mh.SinData(CHKc, 18)
@@ -473,6 +478,7 @@ SkipSetugo2:
             bpr = bpr + 3 * Sizetuc
             If My.Forms.maincad.任意軸名ToolStripMenuItem.Checked Then
                 If Val(Mid(mh.SetugoKekka1(1, LineNo + 1), 2)) > 0 Then
+                    bpq = ""
                     For CHKc = 1 To mh.SinCount
                         If mh.SinData(CHKc, 0) = 2 And mh.SinData(CHKc, 9) = Val(Mid(mh.SetugoKekka1(1, LineNo + 1), 2)) Then
                             bpq = mh.SinData(CHKc, 18)
@@ -613,11 +619,11 @@ SkipSetugo2:
 PageclrChkSkip:
 
         If X_ = 1 Then
-            Exit Sub
+            GoTo ReleaseGdi
         End If
         ' The hardware summary table is drawn only while Check金物数量 is unchecked.
         If Check金物数量.Checked = True Then
-            Exit Sub
+            GoTo ReleaseGdi
         End If
 
         bpr = bpr + 3
@@ -641,7 +647,7 @@ PageclrChkSkip:
                 bpq = ml.man
             End If
             sizeT = oG6.MeasureString(bpq, CHKFont, 3000, sf)
-            TextX = mh.PLeft + (K3 - bqi + 1) * 15 * Sizeyoko - (sizeT.Width + 15 * Sizeyoko) / 2
+            TextX = mh.PLeft + (K3 + 1) * 15 * Sizeyoko - (sizeT.Width + 15 * Sizeyoko) / 2
             TextY = bpr - sizeT.Height / 2
             oG6.DrawString(bpq, CHKFont, Brushes.Black, TextX, TextY)
         Next
@@ -654,7 +660,7 @@ PageclrChkSkip:
             For K3 = 0 To 10
                 bpq = mh.KanaITIRAN(1, K3)
                 sizeT = oG6.MeasureString(bpq, CHKFont, 3000, sf)
-                TextX = mh.PLeft + (K3 - bqi + 1) * 15 * Sizeyoko - (sizeT.Width + 15 * Sizeyoko) / 2
+                TextX = mh.PLeft + (K3 + 1) * 15 * Sizeyoko - (sizeT.Width + 15 * Sizeyoko) / 2
                 TextY = bpr - sizeT.Height / 2
                 oG6.DrawString(bpq, CHKFont, Brushes.Black, TextX, TextY)
             Next
@@ -662,7 +668,7 @@ PageclrChkSkip:
             For K3 = 0 To 10
                 bpq = mh.KanaITIRAN(2, K3)
                 sizeT = oG6.MeasureString(bpq, CHKFont, 3000, sf)
-                TextX = mh.PLeft + (K3 - bqi + 1) * 15 * Sizeyoko - (sizeT.Width + 15 * Sizeyoko) / 2
+                TextX = mh.PLeft + (K3 + 1) * 15 * Sizeyoko - (sizeT.Width + 15 * Sizeyoko) / 2
                 TextY = bpr - sizeT.Height / 2
                 oG6.DrawString(bpq, CHKFont, Brushes.Black, TextX, TextY)
             Next
@@ -708,9 +714,10 @@ PageclrChkSkip:
         TextX = mh.PLeft
         TextY = bpr - sizeT.Height / 2
         oG6.DrawString(bpq, CHKFont, Brushes.Black, TextX, TextY)
-        Exit Sub
+        GoTo ReleaseGdi
 проверка5:
         SizeMojiOrg = 72
+        CHKFont.Dispose()
         CHKFont = New Font(ml.Ό, SizeMojiOrg, FontStyle.Bold)
 
         bpq = ml.nxn
@@ -719,6 +726,11 @@ PageclrChkSkip:
         TextX = 105 - sizeT.Width / 2
         TextY = mh.PTop + 140 - sizeT.Height / 2
         oG6.DrawString(bpq, CHKFont, Brushes.Gray, TextX, TextY)
+ReleaseGdi:
+        CHKFont.Dispose()
+        Pen0.Dispose()
+        Brs.Dispose()
+        sf.Dispose()
 
     End Sub
 End Class
