@@ -111,6 +111,7 @@ Partial Public Class insatu
         'ヘッダー出力
         fontsize = 12
 
+        myfont.Dispose()
         myfont = New Font(mh.InsatuFont, fontsize, FontStyle.Regular)
 
         If bpn = 1 Then
@@ -132,6 +133,7 @@ Partial Public Class insatu
         '壁位置出力
         fontsize = 9
 
+        myfont.Dispose()
         myfont = New Font(mh.InsatuFont, fontsize, FontStyle.Regular)
 
         '');線
@@ -609,7 +611,7 @@ SkipInsatu4:
                         btV = Format(Fix(mh.SonotaJisinRyoku(2, 1) * Kai(0) * 1000) / 1000, ml.KFA)
                     End If
                 ElseIf bpn = 3 Then
-                    btV = Format(Fix(mh.JisinRyoku(bpn) * Kai(0) * 1000) / 1000, ml.LMT) '耐力
+                    btV = Format(Fix(mh.JisinRyoku(bpn) * Kai(0) * 1000) / 1000, ml.KFA) '耐力
                 End If
                 btV = Space(10 - Len(btV)) & btV
                 g.DrawString(btV, myfont, Brushes.Black, xx, yy)
@@ -1145,6 +1147,7 @@ SkipInsatu4:
         If (bpn = 1 And mh.TokusyuKabeJkeisanChk = True And mh.Jusoku50upChk(0) = True) OrElse (bpn = 2 And mh.TokusyuKabeJkeisanChk = True And mh.Jusoku50upChk(1) = True) OrElse (bpn = 3 And mh.TokusyuKabeJkeisanChk = True And mh.Jusoku50upChk(2) = True) Then
             If tu = 10 Then
                 fontsize = 8
+                myfont.Dispose()
                 myfont = New Font(mh.InsatuFont, fontsize, FontStyle.Regular)
                 bqx = bqx + 3
 
@@ -1158,11 +1161,15 @@ SkipInsatu4:
                 g.DrawString(btV, myfont, Brushes.Black, xx, yy)
                 fontsize = 9
 
+                myfont.Dispose()
                 myfont = New Font(mh.InsatuFont, fontsize, FontStyle.Regular)
             End If
         End If
 SkipInsatu5:
         ' Leaves before ErrPrint so the normal path never draws the error text.
+        myfont.Dispose()
+        myPen.Dispose()
+        stringdrawFormat.Dispose()
         Exit Sub
 ' Any runtime error after On Error lands here: an index out of range, a conversion error, or a
 ' negative Space count. Whatever was already drawn stays, and the large silver text is drawn over
@@ -1170,6 +1177,7 @@ SkipInsatu5:
 ErrPrint:
 
         fontsize = 72
+        myfont.Dispose()
         myfont = New Font(ml.Ό, fontsize, FontStyle.Bold)
         btV = ml.Nxn
         textSize = g.MeasureString(btV, myfont, 5000, stringdrawFormat)
@@ -1177,6 +1185,9 @@ ErrPrint:
         xx = 105 - (textSize.Width / 2)
         yy = mh.PTop + 140 - (textSize.Height / 2)
         g.DrawString(btV, myfont, Brushes.Silver, xx, yy)
+        myfont.Dispose()
+        myPen.Dispose()
+        stringdrawFormat.Dispose()
 
 
     End Sub
