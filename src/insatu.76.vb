@@ -123,6 +123,7 @@ Partial Public Class insatu
         Else
             'タイトル
             FontHei = 12
+            FontBase.Dispose()
             FontBase = New Font(ma.mh.InsatuFont, FontHei, FontStyle.Regular)
             If bpn = 1 Then btv = ma.ml.Οч()
             If bpn = 2 Then btv = ma.ml.Οц()
@@ -134,6 +135,7 @@ Partial Public Class insatu
             ' The title font is only used for the title. The body reverts to 9 point before any
             ' further text.
             FontHei = 9
+            FontBase.Dispose()
             FontBase = New Font(ma.mh.InsatuFont, FontHei, FontStyle.Regular)
             bqx = ma.mh.PTop + 8
             bqy = bqx
@@ -288,6 +290,8 @@ Partial Public Class insatu
             btv = ma.mh.SonotaJisinRyoku(1, 0)
         ElseIf bpn = 2 Then
             btv = ma.mh.SonotaJisinRyoku(2, 0)
+        ElseIf bpn = 3 Then
+            btv = ma.mh.JisinRyoku(bpn)
         End If
         zSize2 = sg1.MeasureString(btv, FontBase, 1000, format1)
         p1 = ma.mh.PLeft + 49 - zSize2.Width / 2
@@ -344,6 +348,8 @@ Row1Right:
             btv = ma.mh.SonotaJisinRyoku(1, 0)
         ElseIf bpn = 2 Then
             btv = ma.mh.SonotaJisinRyoku(2, 0)
+        ElseIf bpn = 3 Then
+            btv = ma.mh.JisinRyoku(bpn)
         End If
         zSize2 = sg1.MeasureString(btv, FontBase, 1000, format1)
         p1 = ma.mh.PLeft + 139 - zSize2.Width / 2
@@ -633,6 +639,8 @@ Row4:
                     Else
                         btv = ma.mh.SonotaJisinRyoku(2, 1)
                     End If
+                ElseIf bpn = 3 Then
+                    btv = ma.mh.JisinRyoku(bpn)
                 End If
                 zSize2 = sg1.MeasureString(btv, FontBase, 1000, format1)
                 p1 = ma.mh.PLeft + 49 - zSize2.Width / 2
@@ -694,6 +702,8 @@ Row4:
                     Else
                         btv = ma.mh.SonotaJisinRyoku(2, 1)
                     End If
+                ElseIf bpn = 3 Then
+                    btv = ma.mh.JisinRyoku(bpn)
                 End If
                 zSize2 = sg1.MeasureString(btv, FontBase, 1000, format1)
                 p1 = ma.mh.PLeft + 139 - zSize2.Width / 2
@@ -1223,6 +1233,7 @@ Row4:
         ' size is restored afterwards.
         If n5 = 10 Then
             FontHei = 8
+            FontBase.Dispose()
             FontBase = New Font(ma.mh.InsatuFont, FontHei, FontStyle.Regular)
             bqx = bqx + 3
             btv = ma.ml.Οъ()
@@ -1233,11 +1244,15 @@ Row4:
             p5 = bqx - (zSize2.Height / 2)
             sg1.DrawString(btv, FontBase, Brushes.Black, p1, p5)
             FontHei = 9
+            FontBase.Dispose()
             FontBase = New Font(ma.mh.InsatuFont, FontHei, FontStyle.Regular)
         End If
 ' The normal exit has to jump over ErrorPrint. Without Exit Sub, every page would also get the
 ' error notice.
 Error40:
+        FontBase.Dispose()
+        format1.Dispose()
+        PenBlack.Dispose()
         Exit Sub
 
 ' A runtime error anywhere after the On Error line lands here and stamps a large grey notice over
@@ -1245,6 +1260,7 @@ Error40:
 ' the caller.
 ErrorPrint:
         FontHei = 72
+        FontBase.Dispose()
         FontBase = New Font(ma.ml.Ό(), FontHei, FontStyle.Bold)
         btv = ma.ml.nxn
         zSize2 = sg1.MeasureString(btv, FontBase, 5000, format1)
@@ -1253,6 +1269,9 @@ ErrorPrint:
         p1 = 105 - (zSize2.Width / 2)
         p5 = ma.mh.PTop + 140 - (zSize2.Height / 2)
         sg1.DrawString(btv, FontBase, Brushes.Silver, p1, p5)
+        FontBase.Dispose()
+        format1.Dispose()
+        PenBlack.Dispose()
 
     End Sub
 
