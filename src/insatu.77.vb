@@ -63,6 +63,7 @@ Partial Public Class insatu
 
             '階の名称を書きます                
             FSize = 12
+            objF.Dispose()
             objF = New Font(ma.mh.InsatuFont, FSize, FontStyle.Regular)      'フォント作成
             If (j = 1) Then
 
@@ -84,6 +85,7 @@ Partial Public Class insatu
             work2 = ma.mh.PTop + 2 + 61 * (y - 1)
             g.DrawString(Kaiy, objF, Brushes.Black, work1, work2)  ' 文字列の描画
             FSize = 9
+            objF.Dispose()
             objF = New Font(ma.mh.InsatuFont, FSize, FontStyle.Regular)      'フォント作成
             '-----------------------------------------------
 
@@ -265,6 +267,7 @@ Partial Public Class insatu
             ' The size-7 font is used only for the small markers and is set back to 9 straight
             ' after.
             FSize = 7
+            objF.Dispose()
             objF = New Font(ma.mh.InsatuFont, FSize, FontStyle.Regular)      'フォント作成
             '充足率値
             '（耐力要素数量・平行四辺形倍率等による補正数量） 
@@ -277,6 +280,7 @@ Partial Public Class insatu
             work1 = ma.mh.PLeft + 72
             g.DrawString(Kaiy, objF, Brushes.Black, work1, wk_y + 1 - size.Height)  ' 文字列の描画
             FSize = 9
+            objF.Dispose()
             objF = New Font(ma.mh.InsatuFont, FSize, FontStyle.Regular)      'フォント作成
             '壁量充足率表示
 
@@ -399,6 +403,9 @@ Partial Public Class insatu
             y = y + 1
         Next
         ' Keeps the normal path from running into the error notice.
+        objF.Dispose()
+        objPen.Dispose()
+        sf.Dispose()
         Exit Sub
 
         '----------------------------
@@ -406,12 +413,16 @@ ErrHandler: '枠外
         ' The notice is centred on x = 105 with no PLeft offset and drawn over whatever is already
         ' on the page. There is no Resume, so an error inside this handler goes to the caller.
         FSize = 72
+        objF.Dispose()
         objF = New Font(ma.ml.Ό(), FSize, FontStyle.Bold)      'フォント作成
         Kaiy = ma.ml.nxn()
         size = g.MeasureString(Kaiy, objF, 5000, sf)
         work1 = 105 - size.Width / 2
         work2 = ma.mh.PTop + 140 - size.Height / 2
         g.DrawString(Kaiy, objF, Brushes.Gray, work1, work2)  ' 文字列の描画
+        objF.Dispose()
+        objPen.Dispose()
+        sf.Dispose()
 
     End Sub
 
