@@ -38,6 +38,7 @@ Partial Public Class insatu
         End If
 
         'フォント
+        fnt.Dispose()
         If ma.mh.InsatuFont = ma.ml.Ό() Then
             fnt = New Font(ma.ml.kty(), fontSize, FontStyle.Regular)
         Else
@@ -140,8 +141,8 @@ Partial Public Class insatu
                        (ma.mh.HDhyojiChk(2) = 1 And ((Val(ma.mh.SetugoKekka1(i + 2, j + 2)) > 2.8 And Val(ma.mh.SetugoKekka1(i + 2, j + 2)) <= 3.7) Or (ma.mh.Hyo3Kekka1(i + 2, j + 2) <> "" And Val(ma.mh.SetugoKekka2(i + 2, j + 2)) > 2.8 And Val(ma.mh.SetugoKekka2(i + 2, j + 2)) <= 3.7) Or (Val(ma.mh.NchiNyuroku1(i + 1, j + 1)) > 2.8 And Val(ma.mh.NchiNyuroku1(i + 1, j + 1)) <= 3.7) Or (Val(ma.mh.NchiNyuroku2(i + 1, j + 1)) > 2.8 And Val(ma.mh.NchiNyuroku2(i + 1, j + 1)) <= 3.7))) OrElse
                        (ma.mh.HDhyojiChk(1) = 1 And ((Val(ma.mh.SetugoKekka1(i + 2, j + 2)) > 1.8 And Val(ma.mh.SetugoKekka1(i + 2, j + 2)) <= 2.8) Or (ma.mh.Hyo3Kekka1(i + 2, j + 2) <> "" And Val(ma.mh.SetugoKekka2(i + 2, j + 2)) > 1.8 And Val(ma.mh.SetugoKekka2(i + 2, j + 2)) <= 2.8) Or (Val(ma.mh.NchiNyuroku1(i + 1, j + 1)) > 1.8 And Val(ma.mh.NchiNyuroku1(i + 1, j + 1)) <= 2.8) Or (Val(ma.mh.NchiNyuroku2(i + 1, j + 1)) > 1.8 And Val(ma.mh.NchiNyuroku2(i + 1, j + 1)) <= 2.8))) OrElse
                        (ma.mh.HDhyojiChk(0) = 1 And ((Val(ma.mh.SetugoKekka1(i + 2, j + 2)) > 1.6 And Val(ma.mh.SetugoKekka1(i + 2, j + 2)) <= 1.8) Or (ma.mh.Hyo3Kekka1(i + 2, j + 2) <> "" And Val(ma.mh.SetugoKekka2(i + 2, j + 2)) > 1.6 And Val(ma.mh.SetugoKekka2(i + 2, j + 2)) <= 1.8) Or (Val(ma.mh.NchiNyuroku1(i + 1, j + 1)) > 1.6 And Val(ma.mh.NchiNyuroku1(i + 1, j + 1)) <= 1.8) Or (Val(ma.mh.NchiNyuroku2(i + 1, j + 1)) > 1.6 And Val(ma.mh.NchiNyuroku2(i + 1, j + 1)) <= 1.8))) Then
-                        pen = New Pen(Brushes.Black)
-                        brush = New SolidBrush(ColorTranslator.FromOle(RGB(208, 208, 208)))
+                        pen.Color = Color.Black
+                        brush.Color = ColorTranslator.FromOle(RGB(208, 208, 208))
                         ' Subtracting 170, half of 340, centres the circle on the joint. The fill
                         ' comes before the 30-wide outline so the outline stays on top.
                         pos(1) = Int(Val(ma.mh.Hyo3Kekka1(i + 2, 0))) - 170
@@ -158,8 +159,8 @@ Partial Public Class insatu
                        (ma.mh.HDhyojiChk(2) = 1 And ((Val(ma.mh.SetugoKekka2(i + 2, j + 2)) > 2.8 And Val(ma.mh.SetugoKekka2(i + 2, j + 2)) <= 3.7) Or (Val(ma.mh.NchiNyuroku2(i + 1, j + 1)) > 2.8 And Val(ma.mh.NchiNyuroku2(i + 1, j + 1)) <= 3.7))) OrElse
                        (ma.mh.HDhyojiChk(1) = 1 And ((Val(ma.mh.SetugoKekka2(i + 2, j + 2)) > 1.8 And Val(ma.mh.SetugoKekka2(i + 2, j + 2)) <= 2.8) Or (Val(ma.mh.NchiNyuroku2(i + 1, j + 1)) > 1.8 And Val(ma.mh.NchiNyuroku2(i + 1, j + 1)) <= 2.8))) OrElse
                        (ma.mh.HDhyojiChk(0) = 1 And ((Val(ma.mh.SetugoKekka2(i + 2, j + 2)) > 1.6 And Val(ma.mh.SetugoKekka2(i + 2, j + 2)) <= 1.8) Or (Val(ma.mh.NchiNyuroku2(i + 1, j + 1)) > 1.6 And Val(ma.mh.NchiNyuroku2(i + 1, j + 1)) <= 1.8))) Then
-                        pen = New Pen(Brushes.Black)
-                        brush = New SolidBrush(ColorTranslator.FromOle(RGB(208, 208, 208)))
+                        pen.Color = Color.Black
+                        brush.Color = ColorTranslator.FromOle(RGB(208, 208, 208))
                         pos(1) = Int(Val(ma.mh.Hyo3Kekka1(i + 2, 0))) - 170
                         pos(2) = Int(Val(ma.mh.Hyo3Kekka1(0, j + 2))) - 170
                         g.FillEllipse(brush, pos(1), pos(2), 340, 340)
@@ -169,6 +170,9 @@ Partial Public Class insatu
                 End If
             Next j
         Next i
+        pen.Dispose()
+        brush.Dispose()
+        fnt.Dispose()
     End Sub
 #End Region
 
