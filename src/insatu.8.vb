@@ -79,6 +79,7 @@ Private Sub 印刷ページ設定(ByVal C As Graphics)
             タイトル = タイトル & ma.ml.Λө
         End If
     End If
+    nonFont.Dispose()
 
     nonSng = 8                                                                      'フォントサイズ
     nonFont = New Font(ma.mh.InsatuFont, nonSng, FontStyle.Regular)                       'フォント（スタイル）
@@ -135,6 +136,7 @@ Private Sub 印刷ページ設定(ByVal C As Graphics)
 
     ' The watermark is drawn five times, 50 mm apart, from PTop+40 to PTop+240. Each copy is
     ' centred on x=205 for layout 1.4 and on x=105 otherwise.
+    nonFont.Dispose()
     If Obj = 1.4 Then
         nonSng = 72                                                                      'フォントサイズ
         nonFont = New Font(ma.ml.Ό, nonSng, FontStyle.Bold)                              'フォント（スタイル）
@@ -185,6 +187,7 @@ Private Sub 印刷ページ設定(ByVal C As Graphics)
         C.DrawString(重量表, nonFont, Brushes.Gray, nonSngX, nonSngY)         '描画
     End If
 
+    nonFont.Dispose()
     nonSng = 10.5                                                                'フォントサイズ
     nonFont = New Font(ma.mh.InsatuFont, nonSng, FontStyle.Regular)                    'フォント（スタイル）
 
@@ -243,6 +246,10 @@ Private Sub 印刷ページ設定(ByVal C As Graphics)
         End If
 
     End If
+    nonFont.Dispose()
+    nonPen.Dispose()
+    nonBrush.Dispose()
+    nonSF.Dispose()
 
 End Sub
 
