@@ -108,6 +108,7 @@ Partial Public Class insatu
         End If
 
         KASENAsiz = 8
+        KASENAfnt.Dispose()
         KASENAfnt = New Font(ma.mh.InsatuFont, KASENAsiz, FontStyle.Regular)
         drawX = ma.mh.PLeft
         ' Within each layout the header lines step 3 mm down: title, project name, Komoku(7),
@@ -183,6 +184,7 @@ Partial Public Class insatu
         If Kokudo = 1.4 Then
             'キー(黒）生成
             KASENAsiz = 72
+            KASENAfnt.Dispose()
             ' Five grey 72 pt copies are placed 50 mm apart, from PTop+40 to PTop+240. They are
             ' measured once because the text does not change.
             KASENAfnt = New Font(ma.ml.Ό(), KASENAsiz, FontStyle.Bold)
@@ -221,6 +223,7 @@ Partial Public Class insatu
         Else
             'キー(黒）生成
             KASENAsiz = 72
+            KASENAfnt.Dispose()
             KASENAfnt = New Font(ma.ml.Ό(), KASENAsiz, FontStyle.Bold)
             SEIGOULINE2 = ma.ml.nsq()
             saizuS = g.MeasureString(SEIGOULINE2, KASENAfnt, 5000, cFmt)
@@ -257,6 +260,7 @@ Partial Public Class insatu
         End If
         'フォント再生成
         KASENAsiz = 10.5      '連番
+        KASENAfnt.Dispose()
         KASENAfnt = New Font(ma.mh.InsatuFont, KASENAsiz, FontStyle.Regular)
         '連番表示
 
@@ -335,6 +339,10 @@ Partial Public Class insatu
 
         End If
 
+        KASENAfnt.Dispose()
+        kasene_sobrs.Dispose()
+        LINEPEN.Dispose()
+
     End Sub
 
 
@@ -377,6 +385,7 @@ Partial Public Class insatu
 
         '-----------------------文章
         KASENAsiz = 12
+        KASENAfnt.Dispose()
         KASENAfnt = New Font(ma.mh.InsatuFont, KASENAsiz, FontStyle.Regular)
 
         ' For values other than 1 and 2, SEIGOULINE keeps whatever text it held before this
@@ -395,6 +404,7 @@ Partial Public Class insatu
 
 
         KASENAsiz = 7
+        KASENAfnt.Dispose()
         KASENAfnt = New Font(ma.mh.InsatuFont, KASENAsiz, FontStyle.Regular)
         ' Chooses by Enabled, so the checked state of this box plays no part here.
         If Check軸組斜め方向.Enabled Then
@@ -415,6 +425,7 @@ Partial Public Class insatu
         g.DrawString(SEIGOULINE, KASENAfnt, System.Drawing.Brushes.Black, x, y)
 
         KASENAsiz = 9
+        KASENAfnt.Dispose()
         KASENAfnt = New Font(ma.mh.InsatuFont, KASENAsiz, FontStyle.Regular)
 
         ' When Check金物数量 is checked, neither the hardware table nor the total line is drawn.
@@ -526,6 +537,10 @@ Partial Public Class insatu
 
         ' Set whether or not the table was drawn.
         HousinFlg = True
+
+        KASENAfnt.Dispose()
+        KASENAbrs.Dispose()
+        KASENekei.Dispose()
 
     End Sub
 
