@@ -27,6 +27,7 @@ Partial Public Class insatu
         On Error GoTo L0
 
         fontSize = 12
+        fnt.Dispose()
         fnt = New Font(mh.InsatuFont, fontSize, FontStyle.Regular)
         ' btv, bqx, bqy, bqz, bra, brb, brc, bor, bos, bot and bou are not locals of this method.
         ' The values left in them here are still there after it returns.
@@ -40,6 +41,7 @@ Partial Public Class insatu
         g.DrawString(btv, fnt, Brushes.Black, x, y)
 
         fontSize = 9
+        fnt.Dispose()
         fnt = New Font(mh.InsatuFont, fontSize, FontStyle.Regular)
         linePen.Width = 0.1
         ' bqx is the running vertical position of the next rule or row. bqy keeps the table top
@@ -313,6 +315,7 @@ Partial Public Class insatu
         End If
 
         fontSize = 9
+        fnt.Dispose()
         fnt = New Font(mh.InsatuFont, fontSize, FontStyle.Regular)
 
 
@@ -364,6 +367,7 @@ Partial Public Class insatu
         ' The font must be switched before MeasureString, because sz is measured with the current
         ' fnt. Each 7 pt block is followed by a return to 9 pt.
         fontSize = 7
+        fnt.Dispose()
         fnt = New Font(mh.InsatuFont, fontSize, FontStyle.Regular)
         btv = ml.ntf()
         sz = g.MeasureString(btv, fnt, 5000, fmt)
@@ -379,6 +383,7 @@ Partial Public Class insatu
         g.DrawString(btv, fnt, Brushes.Black, x, y)
 
         fontSize = 9
+        fnt.Dispose()
         fnt = New Font(mh.InsatuFont, fontSize, FontStyle.Regular)
 
         bqx = bqx + 2.5
@@ -723,6 +728,7 @@ Partial Public Class insatu
         g.DrawString(btv, fnt, Brushes.Black, x, y)
 
 
+        fnt.Dispose()
         fnt = New Font(mh.InsatuFont, 7, FontStyle.Regular)
         btv = ml.ntu()
         sz = g.MeasureString(btv, fnt, 5000, fmt)
@@ -730,6 +736,7 @@ Partial Public Class insatu
         y = bqx - sz.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, x, y)
 
+        fnt.Dispose()
         fnt = New Font(mh.InsatuFont, 9, FontStyle.Regular)
         bqx = bqx + 2.5
         ' brb marks the top of the rule at 160, which is drawn when the table is closed. Rows
@@ -758,6 +765,7 @@ Partial Public Class insatu
             g.DrawString(btv, fnt, Brushes.Black, x, y)
         End If
 
+        fnt.Dispose()
         fnt = New Font(mh.InsatuFont, 7, FontStyle.Regular)
         btv = ml.ntw()
         sz = g.MeasureString(btv, fnt, 5000, fmt)
@@ -765,6 +773,7 @@ Partial Public Class insatu
         y = bqx - sz.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, x, y)
 
+        fnt.Dispose()
         fnt = New Font(mh.InsatuFont, 9, FontStyle.Regular)
         btv = ml.lhq()
         sz = g.MeasureString(btv, fnt, 5000, fmt)
@@ -1100,12 +1109,14 @@ Partial Public Class insatu
         If mh.計算ツールChk Then
             ' This note uses the font named by ml.ntc() instead of mh.InsatuFont. fnt is switched
             ' back right after, so the cells that follow are measured in the usual font.
+            fnt.Dispose()
             fnt = New Font(ml.ntc(), 7, FontStyle.Regular)
             btv = ml.Οπ()
             sz = g.MeasureString(btv, fnt, 5000, fmt)
             x = mh.PLeft + 3
             y = bqx - sz.Height / 2
             g.DrawString(btv, fnt, Brushes.Black, x, y)
+            fnt.Dispose()
             fnt = New Font(mh.InsatuFont, 9, FontStyle.Regular)
         End If
 
@@ -1184,6 +1195,7 @@ Partial Public Class insatu
 
 
         bqx = bqx + 2.5
+        fnt.Dispose()
         fnt = New Font(ml.ntc(), 7, FontStyle.Regular)
         btv = ml.nts()
         sz = g.MeasureString(btv, fnt, 5000, fmt)
@@ -1191,6 +1203,7 @@ Partial Public Class insatu
         y = bqx - sz.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, x, y)
 
+        fnt.Dispose()
         fnt = New Font(mh.InsatuFont, 9, FontStyle.Regular)
 
         bqx = bqx + 5
@@ -1199,6 +1212,7 @@ Partial Public Class insatu
         ' pt at the end of the block.
         If Check柱小径数式有.Checked Then
             fontSize = 7
+            fnt.Dispose()
             fnt = New Font(mh.InsatuFont, fontSize, FontStyle.Regular)
             ' mh.計算ツールチk selects a different first three lines and a different right-hand group.
             ' ml.Οχ() on the fourth line and ml.Οό() at the end of the right-hand group are common
@@ -1323,6 +1337,7 @@ Partial Public Class insatu
                 End If
             End If
             fontSize = 9
+            fnt.Dispose()
             fnt = New Font(mh.InsatuFont, fontSize, FontStyle.Regular)
         End If
 
@@ -1953,6 +1968,7 @@ Partial Public Class insatu
 
         If Check柱小径数式有.Checked Then
             fontSize = 7
+            fnt.Dispose()
             fnt = New Font(mh.InsatuFont, fontSize, FontStyle.Regular)
 
             ' Restarts from brc, the bottom of the storey table, not from the current bqx. The
@@ -2187,19 +2203,21 @@ Partial Public Class insatu
             End If
 
             fontSize = 9
+            fnt.Dispose()
             fnt = New Font(mh.InsatuFont, fontSize, FontStyle.Regular)
         End If
 
         ' With either of these checked, the page ends after the load tables. The member table and
         ' the remarks box are not drawn, and Exit Sub also skips the L0 notice.
-        If maincad.Check柱負担3印刷.Checked Or maincad.Check柱負担4印刷.Checked Then Exit Sub
+        If maincad.Check柱負担3印刷.Checked Or maincad.Check柱負担4印刷.Checked Then linePen.Dispose() : blackBrush.Dispose() : fnt.Dispose() : Exit Sub
         ' A second early end. It applies only when all three hold: Radio枠組壁工法 checked,
         ' mh.KeisanHoho equal to 12, and mh.建物重量選択3Chk equal to 1.
-        If maincad.Radio枠組壁工法.Checked And mh.KeisanHoho = 12 And mh.建物重量選択3Chk = 1 Then Exit Sub
+        If maincad.Radio枠組壁工法.Checked And mh.KeisanHoho = 12 And mh.建物重量選択3Chk = 1 Then linePen.Dispose() : blackBrush.Dispose() : fnt.Dispose() : Exit Sub
         ' Member table. Columns are centred at 10, 40, 80, 120 and 160, with rules at 20, 60, 100
         ' and 140 drawn once both stacked tables are done. Rows are 4 high, two advances of 2.
         bqx = bqx + 5
         fontSize = 12
+        fnt.Dispose()
         fnt = New Font(mh.InsatuFont, fontSize, FontStyle.Regular)
         btv = ml.ΒЛ()
         sz = g.MeasureString(btv, fnt, 5000, fmt)
@@ -2209,6 +2227,7 @@ Partial Public Class insatu
         g.DrawString(btv, fnt, Brushes.Black, x, y)
 
         fontSize = 9
+        fnt.Dispose()
         fnt = New Font(mh.InsatuFont, fontSize, FontStyle.Regular)
         linePen.Width = 0.1
 
@@ -2392,11 +2411,11 @@ Partial Public Class insatu
             btv = maincad.Label柱負担２階有効細.Text
             ' Val reads only the leading number of the label. A blank or non-numeric label counts
             ' as 0 and gets the ml.ΞФ() suffix.
-            If Val(btv) <= 150 Then
+            If Val(btv) < 150 Then
                 btv = btv & ml.ΞФ()
             ElseIf Val(btv) = 150 Then
                 btv = btv & ml.ΞЧ()
-            ElseIf Val(btv) = 150 Then
+            ElseIf Val(btv) > 150 Then
                 btv = btv & ml.ΞЦ()
             End If
             sz = g.MeasureString(btv, fnt, 5000, fmt)
@@ -2438,11 +2457,11 @@ Partial Public Class insatu
         btv = maincad.Label柱負担１階有効細.Text
         ' As in the ２階 row, a blank or non-numeric label counts as 0 here and gets the ml.ΞФ()
         ' suffix.
-        If Val(btv) <= 150 Then
+        If Val(btv) < 150 Then
             btv = btv & ml.ΞФ()
         ElseIf Val(btv) = 150 Then
             btv = btv & ml.ΞЧ()
-        ElseIf Val(btv) = 150 Then
+        ElseIf Val(btv) > 150 Then
             btv = btv & ml.ΞЦ()
         End If
         sz = g.MeasureString(btv, fnt, 5000, fmt)
@@ -2508,11 +2527,17 @@ Partial Public Class insatu
             g.DrawLine(linePen, mh.PLeft + 20, bqy, mh.PLeft + 20, bqx)
         End If
         ' Needed so that a normal finish does not fall through into the L0 notice below.
+        linePen.Dispose()
+        blackBrush.Dispose()
+        fnt.Dispose()
         Exit Sub
 ' Error notice: 72 pt bold, in the font named by ml.Ό(), drawn with Brushes.Silver over the partly
 ' drawn page. An error raised inside this block is not caught by L0 again; it goes to the caller.
 L0:
+        linePen.Dispose()
+        blackBrush.Dispose()
         fontSize = 72
+        fnt.Dispose()
         fnt = New Font(ml.Ό(), fontSize, FontStyle.Bold)
         btv = ml.nxn()
         sz = g.MeasureString(btv, fnt, 5000, fmt)
@@ -2521,6 +2546,7 @@ L0:
         x = 105 - sz.Width / 2
         y = mh.PTop + 140 - sz.Height / 2
         g.DrawString(btv, fnt, Brushes.Silver, x, y)
+        fnt.Dispose()
     End Sub
 
 End Class
