@@ -28,6 +28,7 @@ Partial Public Class insatu
         On Error GoTo L1
         '小見出し
         myFontsize = 12
+        myFont.Dispose()
         myFont = New Font(ma.mh.InsatuFont, myFontsize, FontStyle.Regular)
         btv = ma.ml.ΜБ()
         ' A layout width of 5000 is far wider than the table, so single-line strings measure at
@@ -38,6 +39,7 @@ Partial Public Class insatu
         aa.DrawString(btv, myFont, Brushes.Black, x, y)
 
         myFontsize = 9
+        myFont.Dispose()
         myFont = New Font(ma.mh.InsatuFont, myFontsize, FontStyle.Regular)
         myPen.Width = 0.1
         ' The title rule sits 6 units below PTop. bqy keeps it as the top of the outer border for
@@ -48,6 +50,7 @@ Partial Public Class insatu
         aa.DrawLine(myPen, ma.mh.PLeft, bqx, ma.mh.PLeft + 180, bqx)
         bqx = bqx + 2
         If Not My.Forms.maincad.Check柱負担3印刷.Checked Then
+            myPen.Width = 0.1
             GoTo L2
         End If
         '検討項目
@@ -281,12 +284,14 @@ Partial Public Class insatu
             y = bqx - rect.Height / 2
             aa.DrawString(btv, myFont, Brushes.Black, x, y)
             '長さ係数
+            myFont.Dispose()
             myFont = New Font(ma.mh.InsatuFont, 7, FontStyle.Regular)
             btv = ma.ml.Ξц()
             rect = aa.MeasureString(btv, myFont, 5000, myStringFormat)
             x = ma.mh.PLeft + 93
             y = bqx - rect.Height / 2
             aa.DrawString(btv, myFont, Brushes.Black, x, y)
+            myFont.Dispose()
             myFont = New Font(ma.mh.InsatuFont, 9, FontStyle.Regular)
             '小径式
             If Check柱小径数式有.Checked Then
@@ -457,6 +462,7 @@ Partial Public Class insatu
         y = bqx - rect.Height / 2
         aa.DrawString(btv, myFont, Brushes.Black, x, y)
         '項目
+        myFont.Dispose()
         myFont = New Font(ma.ml.ntc(), 7, FontStyle.Regular)
         btv = ""
         ' Val turns the label into a number, so "5", " 5" and "5.0" all match. Empty or
@@ -470,6 +476,7 @@ Partial Public Class insatu
         x = ma.mh.PLeft + 93
         y = bqx - rect.Height / 2
         aa.DrawString(btv, myFont, Brushes.Black, x, y)
+        myFont.Dispose()
         myFont = New Font(ma.mh.InsatuFont, 9, FontStyle.Regular)
         '1階負担座屈
         bqx = bqx + 2
@@ -501,6 +508,7 @@ Partial Public Class insatu
             y = bqx - rect.Height / 2
             aa.DrawString(btv, myFont, Brushes.Black, x, y)
         End If
+        myFont.Dispose()
         myFont = New Font(ma.ml.ntc(), 7, FontStyle.Regular)
         '樹種
         btv = ma.ml.Ξө() & My.Forms.maincad.Combo柱負担樹種.Text & ma.ml.spc()
@@ -508,6 +516,7 @@ Partial Public Class insatu
         x = ma.mh.PLeft + 93
         y = bqx - rect.Height / 2
         aa.DrawString(btv, myFont, Brushes.Black, x, y)
+        myFont.Dispose()
         myFont = New Font(ma.mh.InsatuFont, 9, FontStyle.Regular)
         bqx = bqx + 2
         aa.DrawLine(myPen, ma.mh.PLeft, bqx, ma.mh.PLeft + 90, bqx)
@@ -547,6 +556,7 @@ Partial Public Class insatu
             y = bqx - rect.Height / 2
             aa.DrawString(btv, myFont, Brushes.Black, x, y)
         End If
+        myFont.Dispose()
         myFont = New Font(ma.ml.ntc(), 7, FontStyle.Regular)
         '断面寸法
         btv = ma.ml.spg()
@@ -554,6 +564,7 @@ Partial Public Class insatu
         x = ma.mh.PLeft + 93
         y = bqx - rect.Height / 2
         aa.DrawString(btv, myFont, Brushes.Black, x, y)
+        myFont.Dispose()
         myFont = New Font(ma.mh.InsatuFont, 9, FontStyle.Regular)
         bqx = bqx + 2
         aa.DrawLine(myPen, ma.mh.PLeft, bqx, ma.mh.PLeft + 90, bqx)
@@ -606,6 +617,7 @@ Partial Public Class insatu
         bqx = bqx + 4
         If Check柱小径数式有.Checked Then
             myFontsize = 7
+            myFont.Dispose()
             myFont = New Font(ma.mh.InsatuFont, myFontsize, FontStyle.Regular)
             If ma.mh.Kaidate = 0 Then
                 btv = ma.ml.spi()
@@ -789,6 +801,7 @@ Partial Public Class insatu
             End If
             ' Back to 9 point so the section 4 cells are not measured at the note size.
             myFontsize = 9
+            myFont.Dispose()
             myFont = New Font(ma.mh.InsatuFont, myFontsize, FontStyle.Regular)
         End If
         ' This test runs only after section 3 has been drawn. The jump goes straight to the
@@ -1158,6 +1171,7 @@ L2:
         aa.DrawLine(myPen, ma.mh.PLeft + 130, bqz, ma.mh.PLeft + 130, bqx)
         aa.DrawLine(myPen, ma.mh.PLeft + 155, bqz, ma.mh.PLeft + 155, bqx)
         bqx = bqx + 2
+        myFont.Dispose()
         myFont = New Font(ma.ml.ntc(), 7, FontStyle.Regular)
         btv = ma.ml.ΞЕ()
         btv = btv & ma.ml.Ξф()
@@ -1168,6 +1182,7 @@ L2:
         x = ma.mh.PLeft + 90 - rect.Width / 2
         y = bqx - rect.Height / 2
         aa.DrawString(btv, myFont, Brushes.Black, x, y)
+        myFont.Dispose()
         myFont = New Font(ma.mh.InsatuFont, 9, FontStyle.Regular)
         '1階負担座屈
         bqx = bqx + 2
@@ -1190,6 +1205,7 @@ L2:
         y = bqx - rect.Height / 2
         aa.DrawString(btv, myFont, Brushes.Black, x, y)
         myFontsize = 7
+        myFont.Dispose()
         myFont = New Font(ma.mh.InsatuFont, myFontsize, FontStyle.Regular)
         btv = ma.ml.Ξц()
         rect = aa.MeasureString(btv, myFont, 5000, myStringFormat)
@@ -1207,6 +1223,7 @@ L2:
         y = bqx - rect.Height / 2
         aa.DrawString(btv, myFont, Brushes.Black, x, y)
         myFontsize = 9
+        myFont.Dispose()
         myFont = New Font(ma.mh.InsatuFont, myFontsize, FontStyle.Regular)
         bqx = bqx + 2
         bra = bqx
@@ -1520,6 +1537,7 @@ L2:
         ' follows.
         If Check柱小径数式有.Checked Then
             myFontsize = 7
+            myFont.Dispose()
             myFont = New Font(ma.mh.InsatuFont, myFontsize, FontStyle.Regular)
             btv = ma.ml.Ξє()
             rect = aa.MeasureString(btv, myFont, 5000, myStringFormat)
@@ -1614,6 +1632,7 @@ L2:
                 aa.DrawString(btv, myFont, Brushes.Black, x, y)
             End If
             myFontsize = 9
+            myFont.Dispose()
             myFont = New Font(ma.mh.InsatuFont, myFontsize, FontStyle.Regular)
         End If
 L0:
@@ -1633,6 +1652,7 @@ L0:
         End If
         'せん断補強
         myFontsize = 12
+        myFont.Dispose()
         myFont = New Font(ma.mh.InsatuFont, myFontsize, FontStyle.Regular)
         btv = ma.ml.ΒЛ()
         rect = aa.MeasureString(btv, myFont, 5000, myStringFormat)
@@ -1641,6 +1661,7 @@ L0:
         aa.DrawString(btv, myFont, Brushes.Black, x, y)
 
         myFontsize = 9
+        myFont.Dispose()
         myFont = New Font(ma.mh.InsatuFont, myFontsize, FontStyle.Regular)
         myPen.Width = 0.1
         bqx = bqx + 6
@@ -1792,12 +1813,12 @@ L0:
             aa.DrawString(btv, myFont, Brushes.Black, x, y)
             btv = My.Forms.maincad.Label柱負担２階有効細.Text
             ' Val reads only the leading number of the label, so empty or non-numeric text counts
-            ' as 0 and also gets the ΞФ suffix. A value above 150 prints with no suffix.
-            If Val(btv) <= 150 Then
+            ' as 0 and also gets the ΞФ suffix. A value of 150 gets ΞЧ and above 150 gets ΞЦ.
+            If Val(btv) < 150 Then
                 btv = btv & ma.ml.ΞФ()
             ElseIf Val(btv) = 150 Then
                 btv = btv & ma.ml.ΞЧ()
-            ElseIf Val(btv) = 150 Then
+            ElseIf Val(btv) > 150 Then
                 btv = btv & ma.ml.ΞЦ()
             End If
             rect = aa.MeasureString(btv, myFont, 5000, myStringFormat)
@@ -1830,13 +1851,13 @@ L0:
         y = bqx - rect.Height / 2
         aa.DrawString(btv, myFont, Brushes.Black, x, y)
         btv = My.Forms.maincad.Label柱負担１階有効細.Text
-        ' Same rule as the 2階 row: anything up to 150, including empty text, gets the ΞФ suffix,
-        ' and anything above 150 prints bare.
-        If Val(btv) <= 150 Then
+        ' Same rule as the 2階 row: anything below 150, including empty text, gets the ΞФ suffix,
+        ' 150 gets ΞЧ, and anything above 150 gets ΞЦ.
+        If Val(btv) < 150 Then
             btv = btv & ma.ml.ΞФ()
         ElseIf Val(btv) = 150 Then
             btv = btv & ma.ml.ΞЧ()
-        ElseIf Val(btv) = 150 Then
+        ElseIf Val(btv) > 150 Then
             btv = btv & ma.ml.ΞЦ()
         End If
         rect = aa.MeasureString(btv, myFont, 5000, myStringFormat)
@@ -1903,6 +1924,10 @@ L0:
             ' text that starts at 25.
             aa.DrawLine(myPen, ma.mh.PLeft + 20, bqy, ma.mh.PLeft + 20, bqx)
         End If
+        myFont.Dispose()
+        myPen.Dispose()
+        myBrush.Dispose()
+        myStringFormat.Dispose()
         ' Without this exit, a finished page would fall through into L1 and get the large notice
         ' painted over the report.
         Exit Sub
@@ -1914,6 +1939,7 @@ L1:
         ' second error in these lines is not caught again and passes to the caller.
         myFontsize = 72
         ' The notice font family comes from ma.ml.Ό(), not from InsatuFont.
+        myFont.Dispose()
         myFont = New Font(ma.ml.Ό(), myFontsize, FontStyle.Bold)
         btv = ma.ml.nxn()
         rect = aa.MeasureString(btv, myFont, 5000, myStringFormat)
@@ -1922,5 +1948,9 @@ L1:
         x = (105) - rect.Width / 2
         y = ma.mh.PTop + 140 - (rect.Height / 2)
         aa.DrawString(btv, myFont, Brushes.Silver, x, y)
+        myFont.Dispose()
+        myPen.Dispose()
+        myBrush.Dispose()
+        myStringFormat.Dispose()
     End Sub
 End Class
