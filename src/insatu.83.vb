@@ -31,6 +31,7 @@ Partial Public Class insatu
         bvx = 0
 
         bvy = 12
+        bvw.Dispose()
         bvw = New Font(mh.InsatuFont, bvy, FontStyle.Regular)
         btv = ml.ΜБ
         Dim bwf As System.Drawing.SizeF = aa.MeasureString(btv, bvw, 5000, bwe)
@@ -40,6 +41,7 @@ Partial Public Class insatu
         aa.DrawString(btv, bvw, Brushes.Black, bwb, bwc)
 
         bvy = 9
+        bvw.Dispose()
         bvw = New Font(mh.InsatuFont, bvy, FontStyle.Regular)
 
         bwa.Width = 0.1
@@ -468,6 +470,7 @@ Partial Public Class insatu
         ' The extra note prints only when the load-area value is exactly 5. It uses ml.ntc at 7
         ' points, centred under the load-area figure.
         If Val(maincad.Text詳細柱負担負担面積.Text) = 5 Then
+            bvw.Dispose()
             bvw = New Font(ml.ntc, 7, FontStyle.Regular)
             btv = ml.Ξз
             bwf = aa.MeasureString(btv, bvw, 5000, bwe)
@@ -476,6 +479,7 @@ Partial Public Class insatu
             aa.DrawString(btv, bvw, Brushes.Black, bwb, bwc)
             ' The 9-point print font is restored because every later string is measured and drawn
             ' with bvw.
+            bvw.Dispose()
             bvw = New Font(mh.InsatuFont, 9, FontStyle.Regular)
         End If
 
@@ -1048,6 +1052,7 @@ Partial Public Class insatu
 
             ' The formula line uses ml.ntc at 7 points so it fits on one line. It is centred at
             ' +90, the middle of the 180-wide table, and includes the load-area value.
+            bvw.Dispose()
             bvw = New Font(ml.ntc, 7, FontStyle.Regular)
             btv = ml.ΞЕ
             btv = btv & ml.Ξф
@@ -1058,6 +1063,7 @@ Partial Public Class insatu
             bwc = bqx - bwf.Height / 2
             aa.DrawString(btv, bvw, Brushes.Black, bwb, bwc)
             ' The 9-point font is restored before the next table is measured.
+            bvw.Dispose()
             bvw = New Font(mh.InsatuFont, 9, FontStyle.Regular)
 
             bqx = bqx + 2.5
@@ -1088,6 +1094,7 @@ Partial Public Class insatu
             ' The last three header labels use 7 points to fit their 33-unit columns; the font
             ' returns to 9 points right after.
             bvy = 7
+            bvw.Dispose()
             bvw = New Font(mh.InsatuFont, bvy, FontStyle.Regular)
             btv = ml.Ξц
             bwf = aa.MeasureString(btv, bvw, 5000, bwe)
@@ -1109,6 +1116,7 @@ Partial Public Class insatu
             bwc = bqx - bwf.Height / 2
             aa.DrawString(btv, bvw, Brushes.Black, bwb, bwc)
             bvy = 9
+            bvw.Dispose()
             bvw = New Font(mh.InsatuFont, bvy, FontStyle.Regular)
 
             bqx = bqx + 2.5
@@ -1487,6 +1495,7 @@ Partial Public Class insatu
             ' second column at +93 appears only when mh.Kaidate is 1.
             If Check柱小径数式有.Checked = True Then
                 bvy = 7
+                bvw.Dispose()
                 bvw = New Font(mh.InsatuFont, bvy, FontStyle.Regular)
                 btv = ml.Ξє
                 bwf = aa.MeasureString(btv, bvw, 5000, bwe)
@@ -1598,6 +1607,7 @@ Partial Public Class insatu
                 End If
 
                 bvy = 9
+                bvw.Dispose()
                 bvw = New Font(mh.InsatuFont, bvy, FontStyle.Regular)
 
             End If
@@ -1618,6 +1628,7 @@ Partial Public Class insatu
             End If
 
             bvy = 12
+            bvw.Dispose()
             bvw = New Font(mh.InsatuFont, bvy, FontStyle.Regular)
             btv = ml.ΒЛ
             bwf = aa.MeasureString(btv, bvw, 5000, bwe)
@@ -1630,6 +1641,7 @@ Partial Public Class insatu
             aa.DrawString(btv, bvw, Brushes.Black, bwb, bwc)
 
             bvy = 9
+            bvw.Dispose()
             bvw = New Font(mh.InsatuFont, bvy, FontStyle.Regular)
 
             bwa.Width = 0.1
@@ -1815,13 +1827,13 @@ Partial Public Class insatu
 
                 btv = maincad.Label詳細柱負担２階有効細.Text
                 ' Val reads only the leading number of the label text, so empty or non-numeric
-                ' text counts as 0. Any value up to and including 150, 0 included, gets ml.ΞФ
-                ' appended.
-                If Val(btv) <= 150 Then
+                ' text counts as 0. Any value below 150, 0 included, gets ml.ΞФ appended, 150
+                ' gets ml.ΞЧ and above 150 ml.ΞЦ.
+                If Val(btv) < 150 Then
                     btv = btv & ml.ΞФ
                 ElseIf Val(btv) = 150 Then
                     btv = btv & ml.ΞЧ
-                ElseIf Val(btv) = 150 Then
+                ElseIf Val(btv) > 150 Then
                     btv = btv & ml.ΞЦ
                 End If
                 bwf = aa.MeasureString(btv, bvw, 5000, bwe)
@@ -1860,11 +1872,11 @@ Partial Public Class insatu
             aa.DrawString(btv, bvw, Brushes.Black, bwb, bwc)
 
             btv = maincad.Label詳細柱負担１階有効細.Text
-            If Val(btv) <= 150 Then
+            If Val(btv) < 150 Then
                 btv = btv & ml.ΞФ
             ElseIf Val(btv) = 150 Then
                 btv = btv & ml.ΞЧ
-            ElseIf Val(btv) = 150 Then
+            ElseIf Val(btv) > 150 Then
                 btv = btv & ml.ΞЦ
             End If
             bwf = aa.MeasureString(btv, bvw, 5000, bwe)
@@ -1941,6 +1953,10 @@ Partial Public Class insatu
             End If
 
         End If
+
+        bvw.Dispose()
+        bvz.Dispose()
+        bwa.Dispose()
 
     End Sub
 
