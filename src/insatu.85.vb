@@ -17,6 +17,7 @@ Partial Public Class insatu
         Dim MjrMsg As String = ""
         '表題
         MojiSizeCm = 12.0
+        MJFont2.Dispose()
         MJFont2 = New Font(mh.InsatuFont, MojiSizeCm, Drawing.FontStyle.Regular)
 
         ' btv is set only when bpn is 1 or 2; any other value leaves the title as whatever btv
@@ -37,6 +38,7 @@ Partial Public Class insatu
 
         ' The title alone uses size 12; all grid text goes back to size 9.
         MojiSizeCm = 9.0
+        MJFont2.Dispose()
         MJFont2 = New Font(mh.InsatuFont, MojiSizeCm, Drawing.FontStyle.Regular)
         '横点線
         penw.Width = 0.1
@@ -130,9 +132,10 @@ Partial Public Class insatu
             If idx = 5 Then
                 btv = mh.MenZaiSeino(4, 0)
             End If
-            ' Rows 6 and 7 show a label for the category code, and btv changes only when the code
-            ' matches one of the six listed.
+            ' Rows 6 and 7 show a label for the category code, and stay blank when the code
+            ' matches none of the six listed.
             If idx = 6 Then
+                btv = ""
                 If mh.MenZaiSeino(5, 0) = ml.з Then '木材
                     btv = ml.Ξθ
                 End If
@@ -153,6 +156,7 @@ Partial Public Class insatu
                 End If
             End If
             If idx = 7 Then
+                btv = ""
                 If mh.MenZaiSeino(6, 0) = ml.з Then '木材
                     btv = ml.Ξθ
                 End If
@@ -253,6 +257,9 @@ Partial Public Class insatu
             ga.DrawString(btv, MJFont2, Brushes.Black, MojiX, MojiY)
 
         Next
+        MJFont2.Dispose()
+        penw.Dispose()
+        Brush.Dispose()
     End Sub
 
 End Class
