@@ -29,6 +29,7 @@ Partial Public Class insatu
 		s = ""
 		
 		fontSize = 12.0#
+		fnt.Dispose()
 		fnt = New System.Drawing.Font(ma.mh.InsatuFont, fontSize, System.Drawing.FontStyle.Regular)
         ' If bpn is neither 1 nor 2, btv keeps its earlier value as the title.
         If bpn = 1 Then
@@ -45,6 +46,7 @@ Partial Public Class insatu
         g.DrawString(btv, fnt, System.Drawing.Brushes.Black, x, y)
 		
 		fontSize = 9.0#
+		fnt.Dispose()
 		fnt = New System.Drawing.Font(ma.mh.InsatuFont, fontSize, System.Drawing.FontStyle.Regular)
 		pen.Width = 0.1
 		
@@ -171,7 +173,8 @@ Partial Public Class insatu
                 btv = ma.ml.ΞΤ()
 			End If
 			If i = 1 Then
-				' If no type matches, btv keeps its value from i = 0.
+				' If no type matches, the cell stays blank.
+				btv = ""
 				If ma.mh.MenZaiSeino(5, 0) = ma.ml.з() Then
                     btv = ma.ml.Ξθ()
 				End If
@@ -192,6 +195,7 @@ Partial Public Class insatu
 				End If
 			End If
 			If i = 2 Then
+				btv = ""
 				If ma.mh.MenZaiSeino(6, 0) = ma.ml.з() Then
                     btv = ma.ml.Ξθ()
 				End If
@@ -298,6 +302,9 @@ Partial Public Class insatu
 			y = baseY + 3 + i * 5 - Math.Round(sz.Height / 2, 0)
 			g.DrawString(btv, fnt, System.Drawing.Brushes.Black, x, y)
 		Next 
+		fnt.Dispose()
+		pen.Dispose()
+		brush.Dispose()
 	End Sub
 	
 	Private Sub bvb(ByVal g As System.Drawing.Graphics)
