@@ -57,6 +57,7 @@ Partial Public Class insatu
         '>>2013/01/06>>
 
         sz = 12
+        fnt.Dispose()
         fnt = New Font(mh.InsatuFont, sz)
 
         ' Any Kaisu/Kosu pair not listed here leaves txt1 as it already was, and that text is
@@ -115,6 +116,7 @@ Partial Public Class insatu
 
         ' The title uses 12 pt. Everything after this uses 9 pt.
         sz = 9
+        fnt.Dispose()
         fnt = New Font(mh.InsatuFont, sz)
 
         ' The width is in the page units of g, giving thin grid lines.
@@ -398,6 +400,7 @@ Partial Public Class insatu
 
                 If Kaisu = 1 And Kosu = 4 Then
                 Else
+                    LineY += 5
                     Me.txt1 = ml.nsc
                     os = g.MeasureString(Me.txt1, fnt, 1000, drawFormat)
                     jx = ss1 + 5
@@ -665,6 +668,9 @@ Partial Public Class insatu
         End If
 
 
+        fnt.Dispose()
+        myBrush.Dispose()
+        kp.Dispose()
     End Sub
 
 End Class
