@@ -97,6 +97,7 @@ Partial Public Class insatu
             Next i
 
             ten = 800
+            syotai.Dispose()
             syotai = New Font(ma.mh.InsatuFont, ten, FontStyle.Regular)
 
 
@@ -105,6 +106,7 @@ Partial Public Class insatu
 
                     ' In colour, column 9 values below 3 draw green and the rest orange. In
                     ' grayscale every dimension line is gray.
+                    pn.Dispose()
                     If Checkカラー印刷.Checked = True Then
                         '寸法軸-1
                         If Val(ma.mh.CadData(i, 9)) < 3 Then
@@ -182,6 +184,8 @@ Partial Public Class insatu
 
                         'まず、平面突き出し
                         '外側を描く
+                        pn.Dispose()
+                        brushB.Dispose()
                         If Checkカラー印刷.Checked = True Then
                             ' The brush is changed here for the floor label text, so it is set
                             ' back to black before the footer labels.
@@ -340,6 +344,7 @@ Partial Public Class insatu
 
                     aa.ScaleTransform(1, -1)
                     ten = 2500
+                    syotai.Dispose()
                     syotai = New Font(ma.mh.InsatuFont, ten, FontStyle.Bold)
 
                     ' The box centre sets the label position. y is negated below because the
@@ -365,6 +370,7 @@ Partial Public Class insatu
 
         'ラベル
         ten = 1000
+        syotai.Dispose()
         syotai = New Font(ma.mh.InsatuFont, ten, FontStyle.Regular)
 
         aa.ScaleTransform(1, -1)
@@ -383,6 +389,9 @@ Partial Public Class insatu
         aa.DrawString(btv, syotai, brushB, x, y)
 
         aa.ScaleTransform(1, -1)
+        pn.Dispose()
+        brushB.Dispose()
+        syotai.Dispose()
 
 
     End Sub
