@@ -65,6 +65,7 @@ Partial Public Class insatu
                     ' their direction in column 6 equals mh.YukaKukakuHoko. With any
                     ' YukaKukakuHoko other than 1 or 2, no section is drawn.
                     If mh.YukaKukakuHoko = 1 And mh.CadData(i, 9) = aE And mh.CadData(i, 8) = bpn And mh.CadData(i, 0) = 14 And mh.CadData(i, 6) = 1 Then
+                        line1.Dispose() : b.Dispose()
                         If Checkカラー印刷.Checked = True Then
                             line1 = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(51, 153, 255)))
                             b = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(51, 153, 255)))
@@ -82,45 +83,45 @@ Partial Public Class insatu
                         If bqu = 0 Then
                             ' Segment ends can come in either order, so they are sorted into min
                             ' and max before seeding the box.
-                            If mh.CadData(i, 1) <= mh.CadData(i, 3) Then
+                            If Val(mh.CadData(i, 1)) <= Val(mh.CadData(i, 3)) Then
                                 mh.wxx1 = mh.CadData(i, 1) : mh.wxx2 = mh.CadData(i, 3)
                             Else
                                 mh.wxx2 = mh.CadData(i, 1) : mh.wxx1 = mh.CadData(i, 3)
                             End If
-                            If mh.CadData(i, 2) <= mh.CadData(i, 4) Then
+                            If Val(mh.CadData(i, 2)) <= Val(mh.CadData(i, 4)) Then
                                 mh.wyy1 = mh.CadData(i, 2) : mh.wyy2 = mh.CadData(i, 4)
                             Else
                                 mh.wyy2 = mh.CadData(i, 2) : mh.wyy1 = mh.CadData(i, 4)
                             End If
                             bqu = 1
                         Else
-                            If mh.CadData(i, 1) <= mh.CadData(i, 3) Then
-                                If mh.wxx1 > mh.CadData(i, 1) Then
+                            If Val(mh.CadData(i, 1)) <= Val(mh.CadData(i, 3)) Then
+                                If Val(mh.wxx1) > Val(mh.CadData(i, 1)) Then
                                     mh.wxx1 = mh.CadData(i, 1)
                                 End If
-                                If mh.wxx2 < mh.CadData(i, 3) Then
+                                If Val(mh.wxx2) < Val(mh.CadData(i, 3)) Then
                                     mh.wxx2 = mh.CadData(i, 3)
                                 End If
                             Else
-                                If mh.wxx1 > mh.CadData(i, 3) Then
+                                If Val(mh.wxx1) > Val(mh.CadData(i, 3)) Then
                                     mh.wxx1 = mh.CadData(i, 3)
                                 End If
-                                If mh.wxx2 < mh.CadData(i, 1) Then
+                                If Val(mh.wxx2) < Val(mh.CadData(i, 1)) Then
                                     mh.wxx2 = mh.CadData(i, 1)
                                 End If
                             End If
-                            If mh.CadData(i, 2) <= mh.CadData(i, 4) Then
-                                If mh.wyy1 > mh.CadData(i, 2) Then
+                            If Val(mh.CadData(i, 2)) <= Val(mh.CadData(i, 4)) Then
+                                If Val(mh.wyy1) > Val(mh.CadData(i, 2)) Then
                                     mh.wyy1 = mh.CadData(i, 2)
                                 End If
-                                If mh.wyy2 < mh.CadData(i, 4) Then
+                                If Val(mh.wyy2) < Val(mh.CadData(i, 4)) Then
                                     mh.wyy2 = mh.CadData(i, 4)
                                 End If
                             Else
-                                If mh.wyy1 > mh.CadData(i, 4) Then
+                                If Val(mh.wyy1) > Val(mh.CadData(i, 4)) Then
                                     mh.wyy1 = mh.CadData(i, 4)
                                 End If
-                                If mh.wyy2 < mh.CadData(i, 2) Then
+                                If Val(mh.wyy2) < Val(mh.CadData(i, 2)) Then
                                     mh.wyy2 = mh.CadData(i, 2)
                                 End If
                             End If
@@ -129,6 +130,7 @@ Partial Public Class insatu
                         ' if segments disagree the last one wins.
                         btv = mh.CadData(i, 5)
                     ElseIf mh.YukaKukakuHoko = 2 And mh.CadData(i, 9) = aE And mh.CadData(i, 8) = bpn And mh.CadData(i, 0) = 14 And mh.CadData(i, 6) = 2 Then
+                        line1.Dispose() : b.Dispose()
                         If Checkカラー印刷.Checked = True Then
                             line1 = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(51, 153, 255)))
                             b = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(51, 153, 255)))
@@ -143,45 +145,45 @@ Partial Public Class insatu
                         aa.DrawLine(line1, p0(1), p0(2), p0(3), p0(4))
 
                         If bqu = 0 Then
-                            If mh.CadData(i, 1) <= mh.CadData(i, 3) Then
+                            If Val(mh.CadData(i, 1)) <= Val(mh.CadData(i, 3)) Then
                                 mh.wxx1 = mh.CadData(i, 1) : mh.wxx2 = mh.CadData(i, 3)
                             Else
                                 mh.wxx2 = mh.CadData(i, 1) : mh.wxx1 = mh.CadData(i, 3)
                             End If
-                            If mh.CadData(i, 2) <= mh.CadData(i, 4) Then
+                            If Val(mh.CadData(i, 2)) <= Val(mh.CadData(i, 4)) Then
                                 mh.wyy1 = mh.CadData(i, 2) : mh.wyy2 = mh.CadData(i, 4)
                             Else
                                 mh.wyy2 = mh.CadData(i, 2) : mh.wyy1 = mh.CadData(i, 4)
                             End If
                             bqu = 1
                         Else
-                            If mh.CadData(i, 1) <= mh.CadData(i, 3) Then
-                                If mh.wxx1 > mh.CadData(i, 1) Then
+                            If Val(mh.CadData(i, 1)) <= Val(mh.CadData(i, 3)) Then
+                                If Val(mh.wxx1) > Val(mh.CadData(i, 1)) Then
                                     mh.wxx1 = mh.CadData(i, 1)
                                 End If
-                                If mh.wxx2 < mh.CadData(i, 3) Then
+                                If Val(mh.wxx2) < Val(mh.CadData(i, 3)) Then
                                     mh.wxx2 = mh.CadData(i, 3)
                                 End If
                             Else
-                                If mh.wxx1 > mh.CadData(i, 3) Then
+                                If Val(mh.wxx1) > Val(mh.CadData(i, 3)) Then
                                     mh.wxx1 = mh.CadData(i, 3)
                                 End If
-                                If mh.wxx2 < mh.CadData(i, 1) Then
+                                If Val(mh.wxx2) < Val(mh.CadData(i, 1)) Then
                                     mh.wxx2 = mh.CadData(i, 1)
                                 End If
                             End If
-                            If mh.CadData(i, 2) <= mh.CadData(i, 4) Then
-                                If mh.wyy1 > mh.CadData(i, 2) Then
+                            If Val(mh.CadData(i, 2)) <= Val(mh.CadData(i, 4)) Then
+                                If Val(mh.wyy1) > Val(mh.CadData(i, 2)) Then
                                     mh.wyy1 = mh.CadData(i, 2)
                                 End If
-                                If mh.wyy2 < mh.CadData(i, 4) Then
+                                If Val(mh.wyy2) < Val(mh.CadData(i, 4)) Then
                                     mh.wyy2 = mh.CadData(i, 4)
                                 End If
                             Else
-                                If mh.wyy1 > mh.CadData(i, 4) Then
+                                If Val(mh.wyy1) > Val(mh.CadData(i, 4)) Then
                                     mh.wyy1 = mh.CadData(i, 4)
                                 End If
-                                If mh.wyy2 < mh.CadData(i, 2) Then
+                                If Val(mh.wyy2) < Val(mh.CadData(i, 2)) Then
                                     mh.wyy2 = mh.CadData(i, 2)
                                 End If
                             End If
@@ -195,6 +197,7 @@ Partial Public Class insatu
                     ' exit between them. This is also why every text y below is negated.
                     aa.ScaleTransform(1, -1)
                     p1 = (500 * 5)
+                    font1.Dispose()
                     font1 = New System.Drawing.Font(mh.InsatuFont, p1, System.Drawing.FontStyle.Bold)
                     ' The label centre is the middle of the box: wxx1 = 1000 and wxx2 = 3000 give
                     ' x = 2000. Half the measured text size is then subtracted so the text sits
@@ -215,6 +218,7 @@ Partial Public Class insatu
         ' Axis kind 1 is placed by its x in column 1, and kind 2 by its y in column 2.
         If mh.SinCount <> 0 Then
             p1 = (200 * 5)
+            font1.Dispose()
             If mh.InsatuFont = ml.Ό Then
                 font1 = New System.Drawing.Font(ml.kty, p1, System.Drawing.FontStyle.Regular)
             Else
@@ -223,6 +227,7 @@ Partial Public Class insatu
             For i = 1 To mh.SinCount
                 If mh.SinData(i, 0) = 1 Then
                     '寸法線
+                    b.Dispose()
                     b = New System.Drawing.SolidBrush(System.Drawing.Color.Black)
                     ' The label source is chosen in this order. A chosen free axis name uses the
                     ' comment in column 18, and the default menu uses the prefix plus the number
@@ -285,6 +290,7 @@ Partial Public Class insatu
                     End If
                 ElseIf mh.SinData(i, 0) = 2 Then
                     '寸法線
+                    b.Dispose()
                     b = New System.Drawing.SolidBrush(System.Drawing.Color.Black)
                     If maincad.任意軸名ToolStripMenuItem.Checked = True Then
                         If mh.SinData(i, 18) = ml.kfb Then 'コメントが空白の場合
@@ -336,6 +342,9 @@ Partial Public Class insatu
                 End If
             Next
         End If
+        font1.Dispose()
+        b.Dispose()
+        line1.Dispose()
 
     End Sub
 
