@@ -90,6 +90,7 @@ Partial Public Class insatu
             Bf(1) = cx
             Bf(2) = cy
 
+            hr.Dispose()
             If Checkカラー印刷.Checked = True Then
                 hr = New Pen(Brushes.Orange)
                 hr.Width = 30
@@ -120,6 +121,8 @@ Partial Public Class insatu
             '中心と枠の描画
             '0－枠線
             '1－中心線
+            Brush.Dispose()
+            myfont.Dispose()
             If Checkカラー印刷.Checked = True Then
                 Brush = New SolidBrush(Color.Red)
             Else
@@ -160,6 +163,8 @@ Partial Public Class insatu
             gr.ScaleTransform(1, -1)
 
 
+            Brush.Dispose()
+            myfont.Dispose()
             Brush = New SolidBrush(Color.Black)
 
             s = 600 / (1 + scale)
@@ -210,6 +215,7 @@ Partial Public Class insatu
                     Continue For
                 End If
                 If Checkグリッド印刷.Checked = True Then
+                    hr.Dispose()
                     hr = New Pen(Brushes.Black)
                     hr.DashStyle = Drawing.Drawing2D.DashStyle.Dot
                     hr.Width = 10
@@ -248,6 +254,7 @@ Partial Public Class insatu
                     Continue For
                 End If
                 If Checkグリッド印刷.Checked = True Then
+                    hr.Dispose()
                     hr = New Pen(Brushes.Black)
                     hr.DashStyle = Drawing.Drawing2D.DashStyle.Dot
                     hr.Width = 10
@@ -263,5 +270,8 @@ Partial Public Class insatu
 
         ''作図終わり  
 
+        hr.Dispose()
+        Brush.Dispose()
+        myfont.Dispose()
     End Sub
 End Class
