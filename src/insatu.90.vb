@@ -50,6 +50,7 @@ Partial Public Class insatu
 
         'タイトル部の印刷
         bth = 12
+        btg.Dispose()
         btg = New Font(mh.InsatuFont, bth, FontStyle.Regular)
         ' The title is drawn in the 12 point font just created. The 8 point font for the table is
         ' made only after the title is drawn.
@@ -67,6 +68,7 @@ Partial Public Class insatu
 
         '表頭部の印刷
         bth = 8
+        btg.Dispose()
         btg = New Font(mh.InsatuFont, bth, FontStyle.Regular)
 
         '枠を印刷
@@ -2090,10 +2092,10 @@ Partial Public Class insatu
                     aa.DrawString(btv, btg, Brushes.Black, bti, btj)
                 Next dan
             End If
+            bqx = bqx + 12 + 3
         End If
-        ' This step sits outside the row-6 If, so the table bottom moves down 15 even when row 6
-        ' is skipped. When row 6 is drawn, the thick rule below serves as its bottom rule.
-        bqx = bqx + 12 + 3
+        ' The table bottom moves down 15 only when row 6 is drawn. When row 6 is drawn, the thick
+        ' rule below serves as its bottom rule.
 
         '描画終了
         btt.Width = 0.3
@@ -2125,6 +2127,11 @@ Partial Public Class insatu
         aa.DrawLine(btt, mh.PLeft + 154, bra, mh.PLeft + 154, bqx)
         aa.DrawLine(btt, mh.PLeft + 167, bra, mh.PLeft + 167, bqx)
 
+        btg.Dispose()
+        btt.Dispose()
+        syu.Dispose()
+        btk.Dispose()
+
         ' Without this, a successful pass would fall through into the error notice.
         Exit Sub
 ' This is reached from any error after On Error. The partly drawn page is kept, and the notice is
@@ -2132,6 +2139,7 @@ Partial Public Class insatu
 Err_Renamed:
 
         bth = 72
+        btg.Dispose()
         ' A failure here happens inside the active handler, so it goes up to the caller.
         btg = New Font(ml.Ό, bth, FontStyle.Bold)
         btv = ml.nxn
@@ -2142,6 +2150,10 @@ Err_Renamed:
         bti = 105 - stangSize.Width / 2
         btj = mh.PTop + 140 - stangSize.Height / 2
         aa.DrawString(btv, btg, Brushes.Gray, bti, btj)
+        btg.Dispose()
+        btt.Dispose()
+        syu.Dispose()
+        btk.Dispose()
 
     End Sub
 End Class
