@@ -36,6 +36,7 @@ Partial Public Class insatu
 
         ae = 12
         ' Font作成
+        ab.Dispose()
         ab = New Font(mh.InsatuFont, ae, FontStyle.Regular)
         btv = ml.ΞΕ
         Dim sz As SizeF
@@ -48,6 +49,7 @@ Partial Public Class insatu
 
         ae = 9
         ' Font作成
+        ab.Dispose()
         ab = New Font(mh.InsatuFont, ae, FontStyle.Regular)
 
         '' 天井高の線
@@ -156,6 +158,7 @@ Partial Public Class insatu
 
             ae = 8
             ' Font作成
+            ab.Dispose()
             ab = New Font(mh.InsatuFont, ae, FontStyle.Regular)
 
             For ad = 0 To 37
@@ -212,6 +215,7 @@ Partial Public Class insatu
 
             ae = 9
             ' Font作成
+            ab.Dispose()
             ab = New Font(mh.InsatuFont, ae, FontStyle.Regular)
 
             For ad = 0 To 37
@@ -392,6 +396,7 @@ Partial Public Class insatu
 
             ae = 8
             ' Font作成
+            ab.Dispose()
             ab = New Font(mh.InsatuFont, ae, FontStyle.Regular)
 
             For ad = 0 To 28
@@ -437,6 +442,7 @@ Partial Public Class insatu
 
             ae = 9
             ' Font作成
+            ab.Dispose()
             ab = New Font(mh.InsatuFont, ae, FontStyle.Regular)
 
             '20140714
@@ -562,6 +568,7 @@ Partial Public Class insatu
             bqx = bqx + 2.5
 
             ae = 9
+            ab.Dispose()
             ab = New Font(mh.InsatuFont, ae, FontStyle.Regular)
 
             For ad = 20 To 24
@@ -588,6 +595,7 @@ Partial Public Class insatu
             Next
 
             ae = 8
+            ab.Dispose()
             ab = New Font(mh.InsatuFont, ae, FontStyle.Regular)
             '部位(小)
             btv = ml.luy
@@ -602,6 +610,7 @@ Partial Public Class insatu
 
 
             ae = 9
+            ab.Dispose()
             ab = New Font(mh.InsatuFont, ae, FontStyle.Regular)
             '仕上げ
             For ad = 1 To 5
@@ -663,18 +672,25 @@ Partial Public Class insatu
 
         End If
 
+        ab.Dispose()
+        ag.Dispose()
+        af.Dispose()
         Exit Sub
 ' The error notice is 72-point bold gray text centred on x = 105 and y = PTop+140. The x value
 ' does not include PLeft.
 Err1:
         ae = 72
         ' Font作成
+        ab.Dispose()
         ab = New Font(ml.Ό, ae, FontStyle.Bold)
         btv = ml.nxn
         sz = aa.MeasureString(btv, ab, 5000, sf)
         p1 = 105 - (sz.Width / 2)
         p2 = (mh.PTop + 140) - (sz.Height / 2)
         aa.DrawString(btv, ab, Brushes.Gray, p1, p2)
+        ab.Dispose()
+        ag.Dispose()
+        af.Dispose()
         Exit Sub
     End Sub
 
