@@ -38,6 +38,7 @@ Partial Public Class insatu
 
         p1.Width = 0.1
 
+        f1.Dispose()
         iFontSize = 12
         f1 = New System.Drawing.Font(ma.mh.InsatuFont, iFontSize, FontStyle.Regular)
         If bpn = 1 Then
@@ -60,6 +61,7 @@ Partial Public Class insatu
         bqy = bqx
         gfx.DrawLine(p1, ma.mh.PLeft, bqx, ma.mh.PLeft + 181, bqx)
         bqx = bqx + 3
+        f1.Dispose()
         iFontSize = 9
         f1 = New System.Drawing.Font(ma.mh.InsatuFont, iFontSize, FontStyle.Regular)
         btv = ma.ml.ΞΊ
@@ -135,6 +137,7 @@ Partial Public Class insatu
                         ' MaxKoyaTakasa for this floor. It is drawn 1 unit below the row, at the
                         ' left edge.
                         If InStr(ma.mh.YukaSyuturyokuData1(i, 8), ma.ml.nrj) > 0 Then
+                            f1.Dispose()
                             iFontSize = 6
                             f1 = New System.Drawing.Font(ma.mh.InsatuFont, iFontSize, FontStyle.Regular)
                             btv = ma.ml.ΞΑ & ma.mh.MaxKoyaTakasa(1)
@@ -142,6 +145,7 @@ Partial Public Class insatu
                             fT = bqx + (i * 3) + 1
                             gfx.DrawString(btv, f1, Brushes.Black, fL, fT)
                         End If
+                        f1.Dispose()
                         iFontSize = 9
                         f1 = New System.Drawing.Font(ma.mh.InsatuFont, iFontSize, FontStyle.Regular)
                     End If
@@ -160,6 +164,7 @@ Partial Public Class insatu
                 Else
                     ' Rows of any kind other than 2 or 10 print only their column-1 text. It uses
                     ' a 7-point font at PLeft+3, 1 unit lower than the other rows.
+                    f1.Dispose()
                     iFontSize = 7
                     f1 = New System.Drawing.Font(ma.mh.InsatuFont, iFontSize, FontStyle.Regular)
                     btv = ma.mh.YukaSyuturyokuData1(i, 1)
@@ -184,6 +189,7 @@ Partial Public Class insatu
                 ElseIf ma.mh.YukaSyuturyokuData2(i, 5) = 10 Then
                     If ma.mh.YukaSyuturyokuData2(i, 2) < 99999999 Then
                         If InStr(ma.mh.YukaSyuturyokuData2(i, 8), ma.ml.nrj) > 0 Then
+                            f1.Dispose()
                             iFontSize = 6
                             f1 = New System.Drawing.Font(ma.mh.InsatuFont, iFontSize, FontStyle.Regular)
                             btv = ma.ml.ΞΑ & ma.mh.MaxKoyaTakasa(2)
@@ -191,6 +197,7 @@ Partial Public Class insatu
                             fT = bqx + (i * 3) + 1
                             gfx.DrawString(btv, f1, Brushes.Black, fL, fT)
                         End If
+                        f1.Dispose()
                         iFontSize = 9
                         f1 = New System.Drawing.Font(ma.mh.InsatuFont, iFontSize, FontStyle.Regular)
                     End If
@@ -207,6 +214,7 @@ Partial Public Class insatu
                     fT = bqx + (i * 3)
                     gfx.DrawString(btv, f1, Brushes.Black, fL, fT)
                 Else
+                    f1.Dispose()
                     iFontSize = 7
                     f1 = New System.Drawing.Font(ma.mh.InsatuFont, iFontSize, FontStyle.Regular)
                     btv = ma.mh.YukaSyuturyokuData2(i, 1)
@@ -217,6 +225,7 @@ Partial Public Class insatu
             End If
             ' Resets to 9 point so the area, kind and note columns look the same whichever branch
             ' ran above.
+            f1.Dispose()
             iFontSize = 9
             f1 = New System.Drawing.Font(ma.mh.InsatuFont, iFontSize, FontStyle.Regular)
             If bpn = 1 Then
@@ -307,6 +316,7 @@ Partial Public Class insatu
                         fT = bqx + ((ma.mh.YukaMaisu(bpn) + i) * 3)
                         gfx.DrawString(btv, f1, Brushes.Black, fL, fT)
                     Else
+                        f1.Dispose()
                         iFontSize = 7
                         f1 = New System.Drawing.Font(ma.mh.InsatuFont, iFontSize, FontStyle.Regular)
                         btv = ma.mh.Seino_YukaSyuturyokuData1(i, 1)
@@ -329,6 +339,7 @@ Partial Public Class insatu
                         fT = bqx + ((ma.mh.YukaMaisu(bpn) + i) * 3)
                         gfx.DrawString(btv, f1, Brushes.Black, fL, fT)
                     Else
+                        f1.Dispose()
                         iFontSize = 7
                         f1 = New System.Drawing.Font(ma.mh.InsatuFont, iFontSize, FontStyle.Regular)
                         btv = ma.mh.Seino_YukaSyuturyokuData2(i, 1)
@@ -339,6 +350,7 @@ Partial Public Class insatu
                 End If
                 ' Resets to 9 point after a 7-point extra row, for the same reason as in the
                 ' floor-row loop.
+                f1.Dispose()
                 iFontSize = 9
                 f1 = New System.Drawing.Font(ma.mh.InsatuFont, iFontSize, FontStyle.Regular)
                 If bpn = 1 Then
@@ -410,8 +422,13 @@ Partial Public Class insatu
         ' match the final row count.
         gfx.DrawLine(p1, ma.mh.PLeft, bqy, ma.mh.PLeft, bqx)
         gfx.DrawLine(p1, ma.mh.PLeft + 181, bqy, ma.mh.PLeft + 181, bqx)
+        f1.Dispose()
+        p1.Dispose()
+        _brush.Dispose()
+        sf.Dispose()
         Exit Sub
 ErrHandler:
+        f1.Dispose()
         iFontSize = 72
         f1 = New System.Drawing.Font(ma.ml.Ό, iFontSize, FontStyle.Bold)
         btv = ma.ml.nxn()
@@ -421,5 +438,9 @@ ErrHandler:
         fL = 105 - (strSize.Width / 2)
         fT = (ma.mh.PTop + 140) - (strSize.Height / 2)
         gfx.DrawString(btv, f1, Brushes.Gray, fL, fT)
+        f1.Dispose()
+        p1.Dispose()
+        _brush.Dispose()
+        sf.Dispose()
     End Sub
 End Class
