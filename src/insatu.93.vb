@@ -28,6 +28,7 @@ Partial Public Class insatu
         ' back to 0.1 after each heavy line.
         myPen.Width = 0.1
         bsize = 12
+        myfont.Dispose()
         myfont = New System.Drawing.Font(InsatuFont, bsize, FontStyle.Regular)
         btv = ml.soy
         Dim sizeA As SizeF = g.MeasureString(btv, myfont, 5000, sf)
@@ -38,6 +39,7 @@ Partial Public Class insatu
         g.DrawString(btv, myfont, Brushes.Black, posx, posy)
 
         bsize = 9
+        myfont.Dispose()
         myfont = New System.Drawing.Font(InsatuFont, bsize, FontStyle.Regular)
         '二重線
         bqx = PTop + 10
@@ -103,6 +105,7 @@ Partial Public Class insatu
         g.DrawString(btv, myfont, Brushes.Black, posx, posy)
 
         bsize = 8
+        myfont.Dispose()
         myfont = New System.Drawing.Font(InsatuFont, bsize, FontStyle.Regular)
         For i = 0 To 9
             If i = 0 Then btv = ml.lzn
@@ -192,17 +195,18 @@ Partial Public Class insatu
             If i = 9 Then
                 btv = ml.lsc
             End If
-            sizeA = g.MeasureString(btv, myfont, 3000, sf)
-            posx = PLeft + 18.5 + i * 17 - sizeA.Width / 2
-            posy = bqx - sizeA.Height / 2
-            ' Only the part before the first ml.luy is printed. The centring position above was
-            ' worked out from the full string.
+            ' Only the part before the first ml.luy is printed. The centring position below is
+            ' worked out from that part.
             If InStr(btv, ml.luy) > 0 Then
                 btv = Strings.Left(btv, InStr(btv, ml.luy) - 1)
             End If
+            sizeA = g.MeasureString(btv, myfont, 3000, sf)
+            posx = PLeft + 18.5 + i * 17 - sizeA.Width / 2
+            posy = bqx - sizeA.Height / 2
             g.DrawString(btv, myfont, Brushes.Black, posx, posy)
         Next i
         bsize = 9
+        myfont.Dispose()
         myfont = New System.Drawing.Font(InsatuFont, bsize, FontStyle.Regular)
 
         bqx += 3.5
@@ -569,10 +573,15 @@ Partial Public Class insatu
 
         ' This must stay above the label. Without it, a page that printed without error would also
         ' get the grey notice drawn over it.
+        myfont.Dispose()
+        myPen.Dispose()
+        brush.Dispose()
+        sf.Dispose()
         Exit Sub      'いままでのエラーチェック終わり
 ErrKabe202:
 
         bsize = 72
+        myfont.Dispose()
         myfont = New System.Drawing.Font(ml.FontName, bsize, FontStyle.Bold)
         btv = ml.nxn
         sizeA = g.MeasureString(btv, myfont, 5000, sf)
@@ -581,6 +590,10 @@ ErrKabe202:
         posx = 105 - sizeA.Width / 2
         posy = PTop + 140 - sizeA.Height / 2
         g.DrawString(btv, myfont, Brushes.Gray, posx, posy)
+        myfont.Dispose()
+        myPen.Dispose()
+        brush.Dispose()
+        sf.Dispose()
 
     End Sub
 End Class
