@@ -37,6 +37,7 @@ Partial Public Class insatu
         '見出し
         PFont = 9 * bpx
         ' This replaces the font from the declaration so that the text scales with bpx.
+        Font.Dispose()
         Font = New Drawing.Font(ma.mh.InsatuFont, PFont, _
                Drawing.FontStyle.Regular)
         btv = ma.ml.lwv
@@ -351,12 +352,18 @@ Partial Public Class insatu
 
         ' Restores PLeft before the normal exit.
         ma.mh.PLeft = k
+        Font.Dispose()
+        st.Dispose()
+        Brush.Dispose()
+        Pen.Dispose()
         Exit Sub
 
 ' Positions here are fixed numbers and are not multiplied by bpx. The notice is centred
 ' horizontally on 105 and vertically on PTop+140.
 ErrorHand:
+        ma.mh.PLeft = k
         PFont = 72
+        Font.Dispose()
         Font = New Drawing.Font(ma.ml.Ό, PFont, Drawing.FontStyle.Bold)
 
         btv = ma.ml.nxn
@@ -365,6 +372,10 @@ ErrorHand:
         ws = ma.mh.PTop + 140 - sizef2.Height / 2
 
         aa.DrawString(btv, Font, Brushes.Gray, wb, ws)
+        Font.Dispose()
+        st.Dispose()
+        Brush.Dispose()
+        Pen.Dispose()
     End Sub
 
 End Class
