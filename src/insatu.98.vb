@@ -75,6 +75,7 @@ Partial Public Class insatu
         End If
 
         fSize = 8
+        f.Dispose()
         f = New System.Drawing.Font(mh.InsatuFont, fSize, FontStyle.Regular)
         wLeft = mh.PLeft
         ' Title rows sit 3 mm apart; when bto = 1.4 the whole block is 5 mm lower.
@@ -129,6 +130,7 @@ Partial Public Class insatu
         ' mm; e.g. width 100 gives left 155.
         If bto = 1.4 Then
             fSize = 72
+            f.Dispose()
             f = New System.Drawing.Font(ml.Ό(), fSize, FontStyle.Bold)
             btw = ml.sng()
             'ページによる見出し項目文字数で左マージン決める
@@ -157,6 +159,7 @@ Partial Public Class insatu
 
         Else
             fSize = 72
+            f.Dispose()
             f = New System.Drawing.Font(ml.Ό(), fSize, FontStyle.Bold)
             btw = ml.nsq()
             'ページによる見出し項目文字数で左マージン決める
@@ -187,6 +190,7 @@ Partial Public Class insatu
 
         'ページ番号印刷
         fSize = 10.5
+        f.Dispose()
         f = New System.Drawing.Font(mh.InsatuFont, fSize, FontStyle.Regular)
         If Checkページ印刷.Checked = True Then
             ' Drawing pages jump the counter forward to their stored number, but only when that is
@@ -238,5 +242,9 @@ Partial Public Class insatu
                 g.DrawString(btv, f, System.Drawing.Brushes.Black, wLeft, wTop)
             End If
         End If
+        f.Dispose()
+        strFormat.Dispose()
+        myPen.Dispose()
+        myBrush3.Dispose()
     End Sub
 End Class
