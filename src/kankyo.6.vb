@@ -126,9 +126,8 @@ Partial Public Class kankyo
 
     'グリッド間隔
     KankyoSettei(20) = Textグリッド寸法.Text
-    ' CSng, unlike the Val calls elsewhere, needs numeric text. Empty or non-numeric text raises
-    ' an exception here, after the entries above have already been changed.
-    GRID = CSng(KankyoSettei(20))
+    ' Val, as where the setting is read at start, so empty or non-numeric text gives 0.
+    GRID = Val(KankyoSettei(20))
 
     '線の色コントロール
     If Radioグリッド淡.Checked = True Then KankyoSettei(24) = 0
@@ -1191,13 +1190,14 @@ Partial Public Class kankyo
     maincad.Text準５材質.Text = KankyoSettei(338)
     maincad.Text準５倍率.Text = Format(Val(KankyoSettei(339)), җ)
 
-    ' An empty material name disables the main window button. A non-empty name only sets the
-    ' tooltip and does not enable the button again.
+    ' An empty material name disables the main window button. A non-empty name sets the
+    ' tooltip and enables the button.
     If MenZaiSeino(0, 0) = "" Then
       maincad.ToolTip1.SetToolTip(maincad.RadioButton準壁1, "")
       maincad.RadioButton準壁1.Enabled = False
     Else
       maincad.ToolTip1.SetToolTip(maincad.RadioButton準壁1, MenZaiSeino(0, 0))
+      maincad.RadioButton準壁1.Enabled = True
     End If
 
     If MenZaiSeino(1, 0) = "" Then
@@ -1205,6 +1205,7 @@ Partial Public Class kankyo
       maincad.RadioButton準壁2.Enabled = False
     Else
       maincad.ToolTip1.SetToolTip(maincad.RadioButton準壁2, MenZaiSeino(1, 0))
+      maincad.RadioButton準壁2.Enabled = True
     End If
 
     If MenZaiSeino(2, 0) = "" Then
@@ -1212,6 +1213,7 @@ Partial Public Class kankyo
       maincad.RadioButton準壁3.Enabled = False
     Else
       maincad.ToolTip1.SetToolTip(maincad.RadioButton準壁3, MenZaiSeino(2, 0))
+      maincad.RadioButton準壁3.Enabled = True
     End If
 
     If MenZaiSeino(3, 0) = "" Then
@@ -1219,6 +1221,7 @@ Partial Public Class kankyo
       maincad.RadioButton準壁4.Enabled = False
     Else
       maincad.ToolTip1.SetToolTip(maincad.RadioButton準壁4, MenZaiSeino(3, 0))
+      maincad.RadioButton準壁4.Enabled = True
     End If
 
     If MenZaiSeino(4, 0) = "" Then
@@ -1226,6 +1229,7 @@ Partial Public Class kankyo
       maincad.RadioButton準壁5.Enabled = False
     Else
       maincad.ToolTip1.SetToolTip(maincad.RadioButton準壁5, MenZaiSeino(4, 0))
+      maincad.RadioButton準壁5.Enabled = True
     End If
 
     ' The main window radios are cleared before the match below, so a name that matches nothing
