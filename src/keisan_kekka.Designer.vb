@@ -1209,7 +1209,7 @@ Partial Class keisan_kekka
         Me.Label45.Name = "Label45"
         Me.Label45.Size = New System.Drawing.Size(53, 12)
         Me.Label45.TabIndex = 20
-        Me.Label45.Text = "X方向 "
+        Me.Label45.Text = "Y方向 "
         '
         'LabelＹ方向全耐力壁耐力
         '
