@@ -111,7 +111,7 @@ Partial Module mh
                                 ' j's line at i's start x. For example, j starting at (0,0) with
                                 ' slope 0.5 and i starting at x=4 gives 2, so the band is 2 ±
                                 ' SakuzuGosa.
-                                If CadData(i, 2) >= (CadData(i, 1) - CadData(j, 1)) * dy + CadData(j, 2) - SakuzuGosa And CadData(i, 2) <= (CadData(i, 1) - CadData(j, 1)) * dy + CadData(j, 2) + SakuzuGosa Then
+                                If Not (CadData(i, 2) >= (CadData(i, 1) - CadData(j, 1)) * dy + CadData(j, 2) - SakuzuGosa And CadData(i, 2) <= (CadData(i, 1) - CadData(j, 1)) * dy + CadData(j, 2) + SakuzuGosa) Then
                                     'OK
                                 Else
 
@@ -123,7 +123,7 @@ Partial Module mh
                             ElseIf CadData(i, 3) >= CadData(j, 1) + SakuzuGosa And CadData(i, 3) <= CadData(j, 3) - SakuzuGosa Then
 
                                 ' This is the same projection, taken at i's end x.
-                                If CadData(i, 4) >= (CadData(i, 3) - CadData(j, 1)) * dy + CadData(j, 2) - SakuzuGosa And CadData(i, 4) <= (CadData(i, 3) - CadData(j, 1)) * dy + CadData(j, 2) + SakuzuGosa Then
+                                If Not (CadData(i, 4) >= (CadData(i, 3) - CadData(j, 1)) * dy + CadData(j, 2) - SakuzuGosa And CadData(i, 4) <= (CadData(i, 3) - CadData(j, 1)) * dy + CadData(j, 2) + SakuzuGosa) Then
                                     'OK
                                 Else
 
@@ -223,7 +223,7 @@ ZushinCheck:
                             If CadData(i, 1) >= CadData(j, 1) + SakuzuGosa And CadData(i, 1) <= CadData(j, 3) - SakuzuGosa Then
 
 
-                                If CadData(i, 2) >= (CadData(i, 1) - CadData(j, 1)) * dy + CadData(j, 2) - SakuzuGosa And CadData(i, 2) <= (CadData(i, 1) - CadData(j, 1)) * dy + CadData(j, 2) + SakuzuGosa Then
+                                If Not (CadData(i, 2) >= (CadData(i, 1) - CadData(j, 1)) * dy + CadData(j, 2) - SakuzuGosa And CadData(i, 2) <= (CadData(i, 1) - CadData(j, 1)) * dy + CadData(j, 2) + SakuzuGosa) Then
                                     'OK
                                 Else
 
@@ -234,7 +234,7 @@ ZushinCheck:
 
                             ElseIf CadData(i, 3) >= CadData(j, 1) + SakuzuGosa And CadData(i, 3) <= CadData(j, 3) - SakuzuGosa Then
 
-                                If CadData(i, 4) >= (CadData(i, 3) - CadData(j, 1)) * dy + CadData(j, 2) - SakuzuGosa And CadData(i, 4) <= (CadData(i, 3) - CadData(j, 1)) * dy + CadData(j, 2) + SakuzuGosa Then
+                                If Not (CadData(i, 4) >= (CadData(i, 3) - CadData(j, 1)) * dy + CadData(j, 2) - SakuzuGosa And CadData(i, 4) <= (CadData(i, 3) - CadData(j, 1)) * dy + CadData(j, 2) + SakuzuGosa) Then
                                     'OK
                                 Else
 
