@@ -655,9 +655,9 @@ Namespace Global.ma
                                         End If
                                     Next
 
-                                    ' Unlike the check in the other branch, this range test has no
+                                    ' Like the check in the other branch, this range test allows a
                                     ' SakuzuGosa margin.
-                                    If KenkokuSetugo1(n, 1) < XWidth2(0) Or KenkokuSetugo1(n, 1) > XWidth2(1) Then KenkokuSetugo1(n, 9) = 0.6
+                                    If KenkokuSetugo1(n, 1) < XWidth2(0) - SakuzuGosa Or KenkokuSetugo1(n, 1) > XWidth2(1) + SakuzuGosa Then KenkokuSetugo1(n, 9) = 0.6
 
                                 Else
                                     KenkokuSetugo1(n, 9) = 0.4
@@ -865,11 +865,11 @@ Namespace Global.ma
                                           AndAlso MMM2$ <> ml.lnv() Then
                                             MMM = 0
                                             For i2 = 1 To LineCount
-                                                ' The i2 test here is laid out differently from the
-                                                ' X-direction copy, so the two copies cannot be
-                                                ' merged without checking both conditions.
+                                                ' The i2 test here mirrors the X-direction copy,
+                                                ' with coordinates 1/3 in place of 2/4.
                                                 If CadData(i2, 0) = 7 And CadData(i2, 8) = 2 _
-                                                  And CadData(i2, 1) >= SinData(k, 1) - SakuzuGosa And CadData(i2, 3) <= SinData(k, 1) + SakuzuGosa Then
+                                                  And CadData(i2, 1) >= SinData(k, 1) - SakuzuGosa And CadData(i2, 1) <= SinData(k, 1) + SakuzuGosa _
+                                                  And CadData(i2, 3) >= SinData(k, 1) - SakuzuGosa And CadData(i2, 3) <= SinData(k, 1) + SakuzuGosa Then
                                                     If KenkokuSetugo1(n, 1) > CadData(i2, 2) - SakuzuGosa And KenkokuSetugo1(n, 1) < CadData(i2, 4) + SakuzuGosa Then
                                                         MMM = 1
                                                         Exit For
@@ -1196,9 +1196,9 @@ Namespace Global.ma
 
                     For k = 1 To 5
 
-                        ' This jump leaves the whole backward pass, not just this point. When row
-                        ' 1 qualifies, no backward merge happens for any row.
-                        If n - k < 1 Then GoTo 878
+                        ' Running before row 1 ends the search for this point only, and the
+                        ' point is then left unpaired.
+                        If n - k < 1 Then Exit For
 
                         If Val(KenkokuSetugo1(n - k, 15)) = 0 Then MMM3$ = KenkokuSetugo1(n - k, 15)
 
@@ -1387,7 +1387,7 @@ Namespace Global.ma
 
                         For k = 1 To 5
 
-                            If n - k < 1 Then GoTo 874
+                            If n - k < 1 Then Exit For
 
                             If Val(KenkokuSetugo1(n - k, 15)) = 0 Then MMM3$ = KenkokuSetugo1(n - k, 15)
 
@@ -1437,8 +1437,8 @@ Namespace Global.ma
 
                     If MMM2$ = ml.lnv() And MMM3$ <> ml.lnv() Then
                         For k = 1 To 5
-                            ' Running past the last row ends this forward pass early, like the
-                            ' backward one.
+                            ' Running past the last row ends this forward pass early: no row
+                            ' after n has a matching C side, so none after it can pair either.
                             If n + k > KenkokuSetugoCount Then GoTo 876
                             If Val(KenkokuSetugo1(n + k, 15)) = 0 Then MMM3$ = KenkokuSetugo1(n + k, 15)
                             If MMM3$ = ml.lnv() Then GoTo 873
