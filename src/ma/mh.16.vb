@@ -217,6 +217,8 @@ Partial Module mh
                 KenkokuSetugo1(MMM, 7) = 4
             ElseIf (KenkokuSetugo1(MMM, 3) = 37 Or KenkokuSetugo1(MMM, 3) = 38) And ((KenkokuSetugo1(MMM, 28) = 2 And (KenkokuSetugo1(MMM, 5) = 40 Or KenkokuSetugo1(MMM, 5) = 41)) Or (KenkokuSetugo1(MMM, 28) = 2.5 And (KenkokuSetugo1(MMM, 5) = 42 Or KenkokuSetugo1(MMM, 5) = 43))) Then
                 KenkokuSetugo1(MMM, 7) = 2
+            ElseIf (KenkokuSetugo1(MMM, 28) = 2 And (KenkokuSetugo1(MMM, 5) = 40 Or KenkokuSetugo1(MMM, 5) = 41)) Or (KenkokuSetugo1(MMM, 28) = 2.5 And (KenkokuSetugo1(MMM, 5) = 42 Or KenkokuSetugo1(MMM, 5) = 43)) Then
+                KenkokuSetugo1(MMM, 7) = 0.5
             ElseIf (KenkokuSetugo1(MMM, 3) = 37 Or KenkokuSetugo1(MMM, 3) = 38) Or ((KenkokuSetugo1(MMM, 28) = 4 And (KenkokuSetugo1(MMM, 5) = 40 Or KenkokuSetugo1(MMM, 5) = 41)) Or (KenkokuSetugo1(MMM, 28) = 4.5 And (KenkokuSetugo1(MMM, 5) = 42 Or KenkokuSetugo1(MMM, 5) = 43))) Then
                 KenkokuSetugo1(MMM, 7) = 2.5
             Else
@@ -245,21 +247,23 @@ Partial Module mh
                 KenkokuSetugo1(MMM, 7) = 4
             ElseIf (KenkokuSetugo1(MMM, 5) = 37 Or KenkokuSetugo1(MMM, 5) = 38) And ((KenkokuSetugo1(MMM, 27) = 2 And (KenkokuSetugo1(MMM, 3) = 40 Or KenkokuSetugo1(MMM, 3) = 41)) Or (KenkokuSetugo1(MMM, 27) = 2.5 And (KenkokuSetugo1(MMM, 3) = 42 Or KenkokuSetugo1(MMM, 3) = 43))) Then
                 KenkokuSetugo1(MMM, 7) = 2
+            ElseIf (KenkokuSetugo1(MMM, 27) = 2 And (KenkokuSetugo1(MMM, 3) = 40 Or KenkokuSetugo1(MMM, 3) = 41)) Or (KenkokuSetugo1(MMM, 27) = 2.5 And (KenkokuSetugo1(MMM, 3) = 42 Or KenkokuSetugo1(MMM, 3) = 43)) Then
+                KenkokuSetugo1(MMM, 7) = 0.5
             ElseIf (KenkokuSetugo1(MMM, 5) = 37 Or KenkokuSetugo1(MMM, 5) = 38) Or ((KenkokuSetugo1(MMM, 27) = 4 And (KenkokuSetugo1(MMM, 3) = 40 Or KenkokuSetugo1(MMM, 3) = 41)) Or (KenkokuSetugo1(MMM, 27) = 4.5 And (KenkokuSetugo1(MMM, 3) = 42 Or KenkokuSetugo1(MMM, 3) = 43))) Then
                 KenkokuSetugo1(MMM, 7) = 2.5
             Else
                 KenkokuSetugo1(MMM, 7) = 1
             End If
         ElseIf (KenkokuSetugo1(MMM, 3) = 40 Or KenkokuSetugo1(MMM, 3) = 41 Or KenkokuSetugo1(MMM, 3) = 42 Or KenkokuSetugo1(MMM, 3) = 43) And (KenkokuSetugo1(MMM, 5) = 40 Or KenkokuSetugo1(MMM, 5) = 41 Or KenkokuSetugo1(MMM, 5) = 42 Or KenkokuSetugo1(MMM, 5) = 43) Then
-            If (KenkokuSetugo1(MMM, 3) = 37 Or KenkokuSetugo1(MMM, 3) = 38) And (KenkokuSetugo1(MMM, 5) = 37 Or KenkokuSetugo1(MMM, 5) = 38) Then
+            If ((KenkokuSetugo1(MMM, 27) = 4 And (KenkokuSetugo1(MMM, 3) = 40 Or KenkokuSetugo1(MMM, 3) = 41)) Or (KenkokuSetugo1(MMM, 27) = 4.5 And (KenkokuSetugo1(MMM, 3) = 42 Or KenkokuSetugo1(MMM, 3) = 43))) And ((KenkokuSetugo1(MMM, 28) = 4 And (KenkokuSetugo1(MMM, 5) = 40 Or KenkokuSetugo1(MMM, 5) = 41)) Or (KenkokuSetugo1(MMM, 28) = 4.5 And (KenkokuSetugo1(MMM, 5) = 42 Or KenkokuSetugo1(MMM, 5) = 43))) Then
                 KenkokuSetugo1(MMM, 7) = 4
             ElseIf ((KenkokuSetugo1(MMM, 27) = 2 And (KenkokuSetugo1(MMM, 3) = 40 Or KenkokuSetugo1(MMM, 3) = 41)) Or (KenkokuSetugo1(MMM, 27) = 2.5 And (KenkokuSetugo1(MMM, 3) = 42 Or KenkokuSetugo1(MMM, 3) = 43))) And ((KenkokuSetugo1(MMM, 28) = 2 And (KenkokuSetugo1(MMM, 5) = 40 Or KenkokuSetugo1(MMM, 5) = 41)) Or (KenkokuSetugo1(MMM, 28) = 2.5 And (KenkokuSetugo1(MMM, 5) = 42 Or KenkokuSetugo1(MMM, 5) = 43))) Then
                 KenkokuSetugo1(MMM, 7) = 0
-            ElseIf ((KenkokuSetugo1(MMM, 3) = 37 Or KenkokuSetugo1(MMM, 3) = 38) And ((KenkokuSetugo1(MMM, 28) = 2 And (KenkokuSetugo1(MMM, 5) = 40 Or KenkokuSetugo1(MMM, 5) = 41)) Or (KenkokuSetugo1(MMM, 28) = 2.5 And (KenkokuSetugo1(MMM, 5) = 42 Or KenkokuSetugo1(MMM, 5) = 43)))) Or ((KenkokuSetugo1(MMM, 5) = 37 Or KenkokuSetugo1(MMM, 5) = 38) And ((KenkokuSetugo1(MMM, 27) = 2 And (KenkokuSetugo1(MMM, 3) = 40 Or KenkokuSetugo1(MMM, 3) = 41)) Or (KenkokuSetugo1(MMM, 27) = 2.5 And (KenkokuSetugo1(MMM, 3) = 42 Or KenkokuSetugo1(MMM, 3) = 43)))) Then
+            ElseIf (((KenkokuSetugo1(MMM, 27) = 4 And (KenkokuSetugo1(MMM, 3) = 40 Or KenkokuSetugo1(MMM, 3) = 41)) Or (KenkokuSetugo1(MMM, 27) = 4.5 And (KenkokuSetugo1(MMM, 3) = 42 Or KenkokuSetugo1(MMM, 3) = 43))) And ((KenkokuSetugo1(MMM, 28) = 2 And (KenkokuSetugo1(MMM, 5) = 40 Or KenkokuSetugo1(MMM, 5) = 41)) Or (KenkokuSetugo1(MMM, 28) = 2.5 And (KenkokuSetugo1(MMM, 5) = 42 Or KenkokuSetugo1(MMM, 5) = 43)))) Or (((KenkokuSetugo1(MMM, 28) = 4 And (KenkokuSetugo1(MMM, 5) = 40 Or KenkokuSetugo1(MMM, 5) = 41)) Or (KenkokuSetugo1(MMM, 28) = 4.5 And (KenkokuSetugo1(MMM, 5) = 42 Or KenkokuSetugo1(MMM, 5) = 43))) And ((KenkokuSetugo1(MMM, 27) = 2 And (KenkokuSetugo1(MMM, 3) = 40 Or KenkokuSetugo1(MMM, 3) = 41)) Or (KenkokuSetugo1(MMM, 27) = 2.5 And (KenkokuSetugo1(MMM, 3) = 42 Or KenkokuSetugo1(MMM, 3) = 43)))) Then
                 KenkokuSetugo1(MMM, 7) = 2
             ElseIf ((KenkokuSetugo1(MMM, 27) = 2 And (KenkokuSetugo1(MMM, 3) = 40 Or KenkokuSetugo1(MMM, 3) = 41)) Or (KenkokuSetugo1(MMM, 27) = 2.5 And (KenkokuSetugo1(MMM, 3) = 42 Or KenkokuSetugo1(MMM, 3) = 43))) Or ((KenkokuSetugo1(MMM, 28) = 2 And (KenkokuSetugo1(MMM, 5) = 40 Or KenkokuSetugo1(MMM, 5) = 41)) Or (KenkokuSetugo1(MMM, 28) = 2.5 And (KenkokuSetugo1(MMM, 5) = 42 Or KenkokuSetugo1(MMM, 5) = 43))) Then
                 KenkokuSetugo1(MMM, 7) = 0.5
-            ElseIf (KenkokuSetugo1(MMM, 3) = 37 Or KenkokuSetugo1(MMM, 3) = 38) Or (KenkokuSetugo1(MMM, 5) = 37 Or KenkokuSetugo1(MMM, 5) = 38) Then
+            ElseIf ((KenkokuSetugo1(MMM, 27) = 4 And (KenkokuSetugo1(MMM, 3) = 40 Or KenkokuSetugo1(MMM, 3) = 41)) Or (KenkokuSetugo1(MMM, 27) = 4.5 And (KenkokuSetugo1(MMM, 3) = 42 Or KenkokuSetugo1(MMM, 3) = 43))) Or ((KenkokuSetugo1(MMM, 28) = 4 And (KenkokuSetugo1(MMM, 5) = 40 Or KenkokuSetugo1(MMM, 5) = 41)) Or (KenkokuSetugo1(MMM, 28) = 4.5 And (KenkokuSetugo1(MMM, 5) = 42 Or KenkokuSetugo1(MMM, 5) = 43))) Then
                 KenkokuSetugo1(MMM, 7) = 2.5
             Else
                 KenkokuSetugo1(MMM, 7) = 1
