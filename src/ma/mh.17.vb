@@ -243,8 +243,8 @@ Partial Module mh
                 ' ignored.
                 If CadData(i, 9) = n And CadData(i, 0) = 14 And CadData(i, 6) = 1 And CadData(i, 8) = 1 Then
                     Moji = CadData(i, 14)
-                    ' An entry whose field 14 is empty or equals kfb() takes no row.
-                    If Moji = kfb() Or Moji = "" Then
+                    ' An entry whose field 14 is empty, equals kfb() or lacks khh takes no row.
+                    If Moji = kfb() Or Moji = "" Or InStr(Moji, khh) = 0 Then
                         Exit For
                     End If
                     If InStr(Moji, khh) > 0 Then
@@ -346,7 +346,7 @@ EndTag1:
             For i = 1 To LineCount
                 If CadData(i, 9) = n And CadData(i, 0) = 14 And CadData(i, 6) = 2 And CadData(i, 8) = 1 Then
                     Moji = CadData(i, 14)
-                    If Moji = kfb() Or Moji = "" Then
+                    If Moji = kfb() Or Moji = "" Or InStr(Moji, khh) = 0 Then
                         Exit For
                     End If
                     If InStr(Moji, khh) > 0 Then
@@ -420,6 +420,7 @@ EndTag1:
         Next
 EndTag2:
         ' This is the number of rows filled for the upper storey.
+        If YukaCnt > 20 Then YukaCnt = 20
         YukaBaiHojoCount1 = YukaCnt
         '下段
         If Kaidate = 0 Then Exit Sub
@@ -431,7 +432,7 @@ EndTag2:
             For i = 1 To LineCount
                 If CadData(i, 9) = n And CadData(i, 0) = 14 And CadData(i, 6) = 1 And CadData(i, 8) = 2 Then
                     Moji = CadData(i, 14)
-                    If Moji = kfb() Or Moji = "" Then
+                    If Moji = kfb() Or Moji = "" Or InStr(Moji, khh) = 0 Then
                         Exit For
                     End If
                     If InStr(Moji, khh) > 0 Then
@@ -510,7 +511,7 @@ EndTag3:
             For i = 1 To LineCount
                 If CadData(i, 9) = n And CadData(i, 0) = 14 And CadData(i, 6) = 2 And CadData(i, 8) = 2 Then
                     Moji = CadData(i, 14)
-                    If Moji = kfb() Or Moji = "" Then
+                    If Moji = kfb() Or Moji = "" Or InStr(Moji, khh) = 0 Then
                         Exit For
                     End If
                     If InStr(Moji, khh) > 0 Then
@@ -584,6 +585,7 @@ EndTag3:
         Next
 EndTag4:
         ' This is the number of rows filled for the lower storey.
+        If YukaCnt > 20 Then YukaCnt = 20
         YukaBaiHojoCount2 = YukaCnt
     End Sub
 End Module
