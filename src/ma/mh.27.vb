@@ -40,11 +40,15 @@ Partial Module mh
                     Else
 
                         ' Here the lower line runs in descending order, so its ends swap roles,
-                        ' and both containment cases set the flag.
+                        ' and the flag is set in the same cases as above.
                         If (TyokkaZahyo(1) >= CadData(Cnt, 3) - SakuzuGosa And TyokkaZahyo(3) >= CadData(Cnt, 3) - SakuzuGosa) And (TyokkaZahyo(1) <= CadData(Cnt, 1) + SakuzuGosa And TyokkaZahyo(3) <= CadData(Cnt, 1) + SakuzuGosa) Then
                             TyokkaZahyo(0) = 1
                             Exit For
                         ElseIf (CadData(Cnt, 1) >= TyokkaZahyo(3) - SakuzuGosa And CadData(Cnt, 3) >= TyokkaZahyo(3) - SakuzuGosa) And (CadData(Cnt, 1) <= TyokkaZahyo(1) + SakuzuGosa And CadData(Cnt, 3) <= TyokkaZahyo(1) + SakuzuGosa) Then
+                            TyokkaZahyo(0) = 1
+                            Exit For
+                        ElseIf (CadData(Cnt, 1) >= TyokkaZahyo(1) - SakuzuGosa And CadData(Cnt, 3) >= TyokkaZahyo(1) - SakuzuGosa) And (CadData(Cnt, 1) <= TyokkaZahyo(3) + SakuzuGosa And CadData(Cnt, 3) <= TyokkaZahyo(3) + SakuzuGosa) Then
+                        Else
                             TyokkaZahyo(0) = 1
                             Exit For
                         End If
@@ -71,6 +75,10 @@ Partial Module mh
                             TyokkaZahyo(0) = 1
                             Exit For
                         ElseIf (CadData(Cnt, 2) >= TyokkaZahyo(4) - SakuzuGosa And CadData(Cnt, 4) >= TyokkaZahyo(4) - SakuzuGosa) And (CadData(Cnt, 2) <= TyokkaZahyo(2) + SakuzuGosa And CadData(Cnt, 4) <= TyokkaZahyo(2) + SakuzuGosa) Then
+                            TyokkaZahyo(0) = 1
+                            Exit For
+                        ElseIf (CadData(Cnt, 2) >= TyokkaZahyo(2) - SakuzuGosa And CadData(Cnt, 4) >= TyokkaZahyo(2) - SakuzuGosa) And (CadData(Cnt, 2) <= TyokkaZahyo(4) + SakuzuGosa And CadData(Cnt, 4) <= TyokkaZahyo(4) + SakuzuGosa) Then
+                        Else
                             TyokkaZahyo(0) = 1
                             Exit For
                         End If
