@@ -171,12 +171,12 @@ Partial Module mh
                     ' The table holds coordinates as text: row 0 and column 0, starting at index
                     ' 2. Val parses the stored text, so "1200" with offset 300 becomes 1500.
                     Hyo3Kekka1(i + 2, 0) = Val(Hyo3Kekka1(i + 2, 0)) + GentenIDOX
-                    Hyo3Kekka2(i + 2, 0) = Val(Hyo3Kekka1(i + 2, 0)) + GentenIDOX
+                    Hyo3Kekka2(i + 2, 0) = Val(Hyo3Kekka2(i + 2, 0)) + GentenIDOX
                 Next
 
                 For IDOy = 0 To SetugoTenY - 1
                     Hyo3Kekka1(0, IDOy + 2) = Val(Hyo3Kekka1(0, IDOy + 2)) + GentenIDOY
-                    Hyo3Kekka2(0, IDOy + 2) = Val(Hyo3Kekka1(0, IDOy + 2)) + GentenIDOY
+                    Hyo3Kekka2(0, IDOy + 2) = Val(Hyo3Kekka2(0, IDOy + 2)) + GentenIDOY
                 Next
             End If
             ' These arrays are 0-based, unlike the 1-based arrays above. With a count of 0 the
@@ -275,10 +275,10 @@ Partial Module mh
                 Next
             ElseIf Kaisu = 2 Then
                 For i = 0 To SetugoTenX - 1
-                    Hyo3Kekka2(i + 2, 0) = Val(Hyo3Kekka1(i + 2, 0)) + GentenIDOX
+                    Hyo3Kekka2(i + 2, 0) = Val(Hyo3Kekka2(i + 2, 0)) + GentenIDOX
                 Next
                 For IDOy = 0 To SetugoTenY - 1
-                    Hyo3Kekka2(0, IDOy + 2) = Val(Hyo3Kekka1(0, IDOy + 2)) + GentenIDOY
+                    Hyo3Kekka2(0, IDOy + 2) = Val(Hyo3Kekka2(0, IDOy + 2)) + GentenIDOY
                 Next
             End If
 
