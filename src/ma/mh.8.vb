@@ -268,9 +268,9 @@ Partial Module mh
                                 End If
                             Next i
                             ' B_Renamed already differs from lnv() in this Else, so only the
-                            ' column 1 test against YWidth2 decides. Inside the range the default
+                            ' column 16 test against YWidth2 decides. Inside the range the default
                             ' 1 is kept.
-                            If Not B_Renamed = lnv() And (KenkokuSetugo1(j, 1) < YWidth2(0) - SakuzuGosa Or KenkokuSetugo1(j, 1) > YWidth2(1) + SakuzuGosa) Then
+                            If Not B_Renamed = lnv() And (KenkokuSetugo1(j, 16) < YWidth2(0) - SakuzuGosa Or KenkokuSetugo1(j, 16) > YWidth2(1) + SakuzuGosa) Then
                                 KenkokuSetugo1(j, 9) = 0.6
                             End If
                         Else
@@ -278,7 +278,7 @@ Partial Module mh
                         End If
                     End If
 
-                ElseIf Not B_Renamed = lnv() And (KenkokuSetugo1(j, 1) < YWidth2(0) - SakuzuGosa Or KenkokuSetugo1(j, 1) > YWidth2(1) + SakuzuGosa) Then
+                ElseIf Not B_Renamed = lnv() And (KenkokuSetugo1(j, 16) < YWidth2(0) - SakuzuGosa Or KenkokuSetugo1(j, 16) > YWidth2(1) + SakuzuGosa) Then
                     KenkokuSetugo1(j, 9) = 0.6
                 ElseIf (L1HasiraCHK = False And B_Renamed = lnv()) And KenkokuSetugo2(j, 9) = 0.4 Then
                     ' This depends on the KenkokuSetugo2(j, 9) = 0.4 written by the end block
