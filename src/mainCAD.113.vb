@@ -125,12 +125,12 @@ Partial Public Class maincad
 
                         End If
                         If ma.mh.Miman900Chk = True Then
-                            If Og >= 899 Then
+                            If Og >= 599 Then
                                 GoTo Jyunkabekeisan
                             End If
                         End If
                         If Og < 899 Then
-                            ' With DFRenkabe False, every vertical line under 899 is skipped with
+                            ' With DFRenkabe False, every vertical line under 899 that reaches here is skipped with
                             ' the quasi flag raised. With it True, RenkabeChk2 decides through
                             ' Renkabe, using the seven values placed in RenkabeDATAChk.
                             If ma.mh.DFRenkabe = False Then
@@ -247,8 +247,8 @@ Jyunkabekeisan:
 
 
                     Else
-                        ' Horizontal lines get no short-wall test. When column 9 is 1 or less, a
-                        ' line of any length is counted.
+                        ' Horizontal lines get the same short-wall test as vertical lines and
+                        ' raise the X quasi flags when skipped.
                         If ma.mh.CadData(Chk, 2) = ma.mh.CadData(Chk, 4) Then
                             Og = Fix(Math.Sqrt((ma.mh.CadData(Chk, 3) - ma.mh.CadData(Chk, 1)) ^ 2 + (ma.mh.CadData(Chk, 4) - ma.mh.CadData(Chk, 2)) ^ 2))
                             If ma.mh.CadData(Chk, 9) > 1 Then
@@ -262,6 +262,42 @@ Jyunkabekeisan:
                                     GoTo kosikabeno
                                 End If
                             End If
+                            If ma.mh.Miman900Chk = True Then
+                                If Og >= 599 Then
+                                    GoTo Jyunkabekeisx
+                                End If
+                            End If
+                            If Og < 899 Then
+                                If ma.mh.DFRenkabe = False Then
+                                    If ma.mh.CadData(Chk, 8) = 1 Then
+                                        ma.mh.JunTairyokukabe1XChk = True
+                                    End If
+                                    If ma.mh.CadData(Chk, 8) = 2 Then
+                                        ma.mh.JunTairyokukabe2XChk = True
+                                    End If
+                                    GoTo kosikabeno
+                                Else
+                                    ma.mh.RenkabeDATAChk(0) = ma.mh.CadData(Chk, 0)
+                                    ma.mh.RenkabeDATAChk(1) = ma.mh.CadData(Chk, 1)
+                                    ma.mh.RenkabeDATAChk(2) = ma.mh.CadData(Chk, 2)
+                                    ma.mh.RenkabeDATAChk(3) = ma.mh.CadData(Chk, 3)
+                                    ma.mh.RenkabeDATAChk(4) = ma.mh.CadData(Chk, 4)
+                                    ma.mh.RenkabeDATAChk(5) = ma.mh.CadData(Chk, 8)
+                                    ma.mh.RenkabeDATAChk(6) = ma.mh.CadData(Chk, 12)
+                                    ma.mh.RenkabeChk2()
+
+                                    If ma.mh.Renkabe = False Then
+                                        If ma.mh.CadData(Chk, 8) = 1 Then
+                                            ma.mh.JunTairyokukabe1XChk = True
+                                        End If
+                                        If ma.mh.CadData(Chk, 8) = 2 Then
+                                            ma.mh.JunTairyokukabe2XChk = True
+                                        End If
+                                        GoTo kosikabeno
+                                    End If
+                                End If
+                            End If
+Jyunkabekeisx:
                             If ma.mh.CadData(Chk, 9) > 1 Then
                                 ma.mh.JunkabeDATAChk(0) = ma.mh.CadData(Chk, 0)
                                 ma.mh.JunkabeDATAChk(1) = ma.mh.CadData(Chk, 1)
@@ -424,12 +460,12 @@ Jyunkabekeis:
                                 End If
                             End If
 
-                            If NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.CadData(Chk, 3) - ma.mh.CadData(Chk, 1)}, Nothing, Nothing, Nothing) >= ma.mh.NanameGosa Then
+                            If NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.CadData(Chk, 4) - ma.mh.CadData(Chk, 2)}, Nothing, Nothing, Nothing) >= ma.mh.NanameGosa Then
                                 ' The +0.1 before Fix lifts a product such as 129.9999, from an
                                 ' inexact 1.3, up to 130. Without it the total would drop by 0.01.
                                 ma.mh.Seino_JUNKabeRyoY(ma.mh.CadData(Chk, 8)) = Fix((KabeRyoY(ma.mh.CadData(Chk, 8)) * 100) + 0.1) / 100
                             End If
-                            If NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.CadData(Chk, 4) - ma.mh.CadData(Chk, 2)}, Nothing, Nothing, Nothing) >= ma.mh.NanameGosa Then
+                            If NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.CadData(Chk, 3) - ma.mh.CadData(Chk, 1)}, Nothing, Nothing, Nothing) >= ma.mh.NanameGosa Then
                                 ma.mh.Seino_JUNKabeRyoX(ma.mh.CadData(Chk, 8)) = Fix((KabeRyoX(ma.mh.CadData(Chk, 8)) * 100) + 0.1) / 100
                             End If
 
@@ -691,6 +727,7 @@ kosikabeno:
         End If
 
         toz()
+        SS.Dispose()
 
         ' Mode 5 returns after toz() without touching the labels. Modes 1 and 9 both show the
         ' current floor's totals using the format from ma.ml.kfa().
