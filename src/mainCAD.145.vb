@@ -376,8 +376,8 @@ Partial Public Class maincad
         If NyuryokuMode = 41 Or NyuryokuMode = 42 Or NyuryokuMode = 30 Then
             kosuu = ma.mh.Kaku4Count
         End If
-        ' With two or fewer outlines nothing is checked, in any mode.
-        If ma.mh.Kaku4Count > 2 Then
+        ' With no outlines nothing is checked, in any mode.
+        If ma.mh.Kaku4Count > 0 Then
             For i = 1 To kosuu
                 cnt = 0
                 For j = 1 To ma.mh.LineCount
