@@ -24,7 +24,7 @@ Partial Public Class maincad
         Dim objFont As New Font(mh.InsatuFont, fs, FontStyle.Regular)
         Dim sz As SizeF
         Dim sf As New StringFormat
-        Dim h1 As Integer
+        Dim h1 As Single
         Dim L1, gx As Single
         Dim ZZ, Syo, YY As Object
 
@@ -84,7 +84,7 @@ Partial Public Class maincad
         End If
 
         '2014/05/27
-        objFont = New Font(ml.Ό(), 8, FontStyle.Regular)
+        objFont.Dispose() : objFont = New Font(ml.Ό(), 8, FontStyle.Regular)
         ' The version line and the project name sit 10 mm and 7 mm above the top origin, outside
         ' the frame.
         Call g.DrawString(ml.nsp() & mh.VERSION & ml.mfo(), objFont, Brushes.Black, CSng(PLeft), CSng(PTop - 10))
@@ -94,7 +94,7 @@ Partial Public Class maincad
         '******************************************************************************
         '' 2014/05
         '2014/05/27
-        objFont = New Font(ml.Ό(), 72, FontStyle.Bold)
+        objFont.Dispose() : objFont = New Font(ml.Ό(), 72, FontStyle.Bold)
         ' The watermark is drawn before the table so that the table lines and text print over it.
         obg1 = ml.nsq()
         ' A width limit of 5000 stops MeasureString from wrapping, so sz is the single-line size
@@ -132,7 +132,7 @@ Partial Public Class maincad
 
         If mh.ベタ基礎印刷頁有 Then
             '頁番号
-            objFont = New Font(mh.InsatuFont, 10.5, FontStyle.Regular)
+            objFont.Dispose() : objFont = New Font(mh.InsatuFont, 10.5, FontStyle.Regular)
             obg1 = ml.nsy() & CStr(ベタ基礎印刷頁) & ml.nsz()
             sz = g.MeasureString(obg1, objFont, 1000, sf)
             ' The page number is centred 90 mm across the table, with its bottom edge 275 mm below
@@ -145,7 +145,7 @@ Partial Public Class maincad
         '工事名
         '2014/05/27
         fs = 12
-        objFont = New Font(mh.InsatuFont, fs, FontStyle.Regular)
+        objFont.Dispose() : objFont = New Font(mh.InsatuFont, fs, FontStyle.Regular)
         obg1 = ml.nxj()
         sz = g.MeasureString(obg1, objFont, 5000, sf)
         ' This centres the title in the 180 mm table. A title 60 mm wide starts at PLeft + 60.
@@ -154,7 +154,7 @@ Partial Public Class maincad
         Call g.DrawString(obg1, objFont, Brushes.Black, gx, L1)
         '
         fs = 9
-        objFont = New Font(mh.InsatuFont, fs, FontStyle.Regular)
+        objFont.Dispose() : objFont = New Font(mh.InsatuFont, fs, FontStyle.Regular)
         objPen.Width = 0.1
         ' ZZ keeps the frame top so that the outer vertical borders can be drawn once the table
         ' height is known.
@@ -225,7 +225,7 @@ Partial Public Class maincad
         ' 2014/05
         fs = 7
 
-        objFont = New Font(mh.InsatuFont, fs, FontStyle.Regular)
+        objFont.Dispose() : objFont = New Font(mh.InsatuFont, fs, FontStyle.Regular)
         '階高（単位
         '2014/05/27
         obg1 = ml.ntf()
@@ -246,7 +246,7 @@ Partial Public Class maincad
         ' 2014/05
         fs = 9
 
-        objFont = New Font(mh.InsatuFont, fs, FontStyle.Regular)
+        objFont.Dispose() : objFont = New Font(mh.InsatuFont, fs, FontStyle.Regular)
 
         '2014/05/27
         hlf = hlf + 2.5
@@ -509,7 +509,7 @@ Partial Public Class maincad
 
         '' 2014/05
         fs = 7
-        objFont = New Font(ml.ntc(), fs, FontStyle.Regular)
+        objFont.Dispose() : objFont = New Font(ml.ntc(), fs, FontStyle.Regular)
         '2014/05/27
         obg1 = ml.nts()
         sz = g.MeasureString(obg1, objFont, 5000, sf)
@@ -520,7 +520,7 @@ Partial Public Class maincad
         Call g.DrawString(obg1, objFont, Brushes.Black, gx, L1)
 
         '2014/05/27
-        objFont = New Font(mh.InsatuFont, 9, FontStyle.Regular)
+        objFont.Dispose() : objFont = New Font(mh.InsatuFont, 9, FontStyle.Regular)
         '上階積載
         hlf = hlf + 2.5
         Call g.DrawLine(objPen, CSng(PLeft), CSng(hlf), CSng(180 + PLeft), CSng(hlf))
@@ -541,14 +541,14 @@ Partial Public Class maincad
         Call g.DrawString(obg1, objFont, Brushes.Black, gx, L1)
 
         '' 2014/05
-        objFont = New Font(mh.InsatuFont, 7, FontStyle.Regular)
+        objFont.Dispose() : objFont = New Font(mh.InsatuFont, 7, FontStyle.Regular)
         obg1 = ml.ntu()
         sz = g.MeasureString(obg1, objFont, 5000, sf)
         gx = CSng(PLeft + 160 - sz.Width / 2)
         L1 = CSng(hlf - sz.Height / 2)
         Call g.DrawString(obg1, objFont, Brushes.Black, gx, L1)
 
-        objFont = New Font(mh.InsatuFont, 9, FontStyle.Regular)
+        objFont.Dispose() : objFont = New Font(mh.InsatuFont, 9, FontStyle.Regular)
         '上階積載
         hlf = hlf + 2.5
         ' 積載3罫線
@@ -577,14 +577,14 @@ Partial Public Class maincad
 
         '2014/05/27
         '屋根軒出（単位
-        objFont = New Font(mh.InsatuFont, 7, FontStyle.Regular)
+        objFont.Dispose() : objFont = New Font(mh.InsatuFont, 7, FontStyle.Regular)
         obg1 = ml.ntw()
         sz = g.MeasureString(obg1, objFont, 5000, sf)
         gx = CSng(PLeft + 130 - sz.Width / 2)
         L1 = CSng(hlf - sz.Height / 2)
         Call g.DrawString(obg1, objFont, Brushes.Black, gx, L1)
 
-        objFont = New Font(mh.InsatuFont, 9, FontStyle.Regular)
+        objFont.Dispose() : objFont = New Font(mh.InsatuFont, 9, FontStyle.Regular)
         ''１階
         obg1 = ml.lhq()
         sz = g.MeasureString(obg1, objFont, 5000, sf)
@@ -938,12 +938,13 @@ Partial Public Class maincad
 
         ' This exit keeps the normal path from falling into PRTERR. Without it, every sheet would
         ' also carry the error stamp.
+        objFont.Dispose() : objPen.Dispose() : myBrush.Dispose() : sf.Dispose()
         Exit Sub
 PRTERR:
 
         '** 0714go
         fs = 72
-        objFont = New Font(ml.Ό(), fs, FontStyle.Bold)
+        objFont.Dispose() : objFont = New Font(ml.Ό(), fs, FontStyle.Bold)
         obg1 = ml.nxn()
         sz = g.MeasureString(obg1, objFont, 5000, sf)
         ' The error message is centred on the sheet at the middle watermark row, PTop + 140, over
@@ -951,6 +952,7 @@ PRTERR:
         gx = 105 - sz.Width / 2
         L1 = PTop + 140 - sz.Height / 2
         Call g.DrawString(obg1, objFont, Brushes.Gray, gx, L1)
+        objFont.Dispose() : objPen.Dispose() : myBrush.Dispose() : sf.Dispose()
     End Sub
 
 End Class
