@@ -20,7 +20,7 @@ Partial Public Class maincad
         Dim br1 As New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(245, 255, 255)))
 
         Dim r As New Rectangle
-        If mh.LineCount = 0 Then Exit Sub
+        If mh.LineCount = 0 Then Pe1.Dispose() : br1.Dispose() : Exit Sub
 
         For i = 1 To mh.LineCount
 
@@ -43,12 +43,15 @@ Partial Public Class maincad
                 r.Height = Int(Math.Abs(Val(mh.CadData(i, 2)) - Val(mh.CadData(i, 4)))) + 120
                 ' Kind 5 is filled pink and framed magenta; any other kind gets only a blue frame.
                 If mh.CadData(i, 7) = 5 Then
+                    br1.Dispose()
                     br1 = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 204, 255)))
                     iny.FillRectangle(br1, r)
+                    Pe1.Dispose()
                     Pe1 = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
                     Pe1.Width = 50
                     iny.DrawRectangle(Pe1, r)
                 Else
+                    Pe1.Dispose()
                     Pe1 = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 255)))
                     Pe1.Width = 50
                     iny.DrawRectangle(Pe1, r)
@@ -56,6 +59,9 @@ Partial Public Class maincad
             End If
 
         Next
+
+        Pe1.Dispose()
+        br1.Dispose()
 
     End Sub
 
@@ -91,12 +97,13 @@ Partial Public Class maincad
         For i = 1 To 5
             ll(i) = 0
         Next
-        If mh.LineCount = 0 Then Exit Sub
+        If mh.LineCount = 0 Then fon.Dispose() : sf.Dispose() : Pen2.Dispose() : BR1.Dispose() : Exit Sub
 
         For i = 1 To mh.LineCount
 
             If mh.CadData(i, 8) = mh.Kaisu And mh.CadData(i, 0) = 12 Then
 
+                Pen2.Dispose()
                 If mh.CadData(i, 7) = 25 Then
                     If Val(mh.CadData(i, 9)) < 3 Then
                         Pen2 = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(0, 192, 0)))
@@ -181,6 +188,11 @@ Partial Public Class maincad
 
         If mh.WorkSentakuSyile = 11 Then Label壁量Ｘ.Text = CStr(n)
 
+        fon.Dispose()
+        sf.Dispose()
+        Pen2.Dispose()
+        BR1.Dispose()
+
     End Sub
 
     ''' <summary>
@@ -203,7 +215,7 @@ Partial Public Class maincad
         Dim ll(10)
 
         On Error Resume Next
-        If mh.LineCount = 0 Then Exit Sub
+        If mh.LineCount = 0 Then Pen2.Dispose() : Exit Sub
         For i = 1 To mh.LineCount
 
             If mh.CadData(i, 8) = mh.Kaisu And mh.CadData(i, 0) = 12 Then
@@ -233,6 +245,8 @@ Partial Public Class maincad
             End If
 
         Next
+
+        Pen2.Dispose()
 
     End Sub
 
