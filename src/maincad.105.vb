@@ -49,6 +49,10 @@ Partial Public Class maincad
 						For i = 0 To 4
 							imz(CrossCount, i) = mh.BunkatuData(j, i)
 						Next
+					Else
+						For i = 0 To 4
+							imz(CrossCount, i) = 0
+						Next
 					End If
 					' CrossCount advances for every entry, so imz row j stays aligned with
 					' BunkatuData row j and WWorkLine is that row's 1-based position.
@@ -61,6 +65,10 @@ Partial Public Class maincad
 					If mh.BunkatuData(j, 7) = 2 Then
 						For i = 0 To 4
 							imz(CrossCount, i) = mh.BunkatuData(j, i)
+						Next
+					Else
+						For i = 0 To 4
+							imz(CrossCount, i) = 0
 						Next
 					End If
 					CrossCount = CrossCount + 1
