@@ -501,7 +501,7 @@ Partial Public Class maincad
                 Next
             Next
         End If
-        If ma.mh.WorkSentakuSyile = 0 And ma.mh.WorkSentakuSyile = 6 AndAlso (ma.mh.WorkStyle = 4 Or ma.mh.WorkStyle = 5) Then
+        If (ma.mh.WorkSentakuSyile = 0 Or ma.mh.WorkSentakuSyile = 6) AndAlso (ma.mh.WorkStyle = 4 Or ma.mh.WorkStyle = 5) Then
             'ÆÒ¼Þ½
         Else
             n = 0
