@@ -33,10 +33,14 @@ Partial Public Class maincad
 
         Brush1 = New SolidBrush(ColorTranslator.FromOle(RGB(245, 255, 255)))
         If mh.WorkSentakuSyile = 1 Or mh.WorkSentakuSyile = 3 Then
+            Brush1.Dispose()
             Brush1 = New SolidBrush(Color.Black)
         ElseIf mh.WorkSentakuSyile = 0 Then
+            Brush1.Dispose()
             Brush1 = New SolidBrush(ColorTranslator.FromOle(RGB(100, 100, 100)))
         End If
+
+        Try
 
         If Radio軸組工法.Checked = True Then
             ' Each grid point gets a 160 by 160 square centred on it, hence the offset of 80.
@@ -79,6 +83,7 @@ Partial Public Class maincad
         ' The label is drawn only for modes 1 and 3. The brush is set again here, so the earlier
         ' choice does not reach the text.
         If mh.WorkSentakuSyile = 1 Or mh.WorkSentakuSyile = 3 Then
+            Brush1.Dispose()
             Brush1 = New SolidBrush(Color.Black)
             Dim MojiTmp As String
             '壁の寸法数値の表示
@@ -398,8 +403,12 @@ Partial Public Class maincad
             iny.ScaleTransform(1, -1)
         End If
 
+        Finally
         'フォントを破棄します
         MojiFont.Dispose()
+        Brush1.Dispose()
+        Pen1.Dispose()
+        End Try
     End Sub
 
 
