@@ -21,6 +21,7 @@ Partial Public Class maincad
         Dim pn As Pen = New Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
         Dim fb As New SolidBrush(
             ColorTranslator.FromOle(RGB(255, 0, 255)))
+        Try
 
 
         '#203 直交線の開始座標を保持する
@@ -212,6 +213,13 @@ Partial Public Class maincad
         '再度反転して元に戻しておく
         ioc.ScaleTransform(1, -1)
 
+        Finally
+            fb.Dispose()
+            pn.Dispose()
+            sf.Dispose()
+            font1.Dispose()
+        End Try
+
     End Sub
 Sub ImgTypeCAD()
 
@@ -241,6 +249,7 @@ Sub ImgTypeCAD()
 
         Next
 
+        fb2.Dispose()
 
     End Sub
 End Class
