@@ -224,6 +224,7 @@ Partial Public Class maincad
                 iny.DrawLine(Pn, i(1), i(2), i(3), i(4))
             Next
         End If
+        Pn.Dispose()
 
     End Sub
     ''' <summary>
@@ -241,6 +242,7 @@ Partial Public Class maincad
         x(1) = Int(ino(1))
         y(1) = Int(inp(1))
         iny.DrawLine(myPen, x(0), y(0), x(1), y(1))
+        myPen.Dispose()
 
     End Sub
     Private Sub tpd()
@@ -296,7 +298,9 @@ Partial Public Class maincad
         myPolygon = MyPoint                ' 　　この変数は、Pointのインスタンスの配列を参照
         '--------------------------------------
         If ma.mh.WorkStyle = 4 Or ma.mh.WorkStyle = 5 Or ma.mh.WorkStyle = 6 Or ma.mh.WorkStyle = 110 Then
+            myPen1.Dispose()
             myPen1 = New Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
+            myBrush2.Dispose()
             myBrush2 = New SolidBrush(ColorTranslator.FromOle(RGB(255, 204, 255)))
             iny.FillPolygon(myBrush2, myPolygon, FillMode.Winding)    ' 塗りつぶす場合
             iny.DrawPolygon(myPen1, myPolygon)
@@ -311,6 +315,7 @@ Partial Public Class maincad
                         ' position below is negated. The second ScaleTransform restores the axis,
                         ' so the two calls must stay paired.
                         iny.ScaleTransform(1, -1)
+                        myBrush2.Dispose()
                         myBrush2 = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255)))
                         ' The name is placed at the triangle's centroid. For example, (0,0),
                         ' (300,0) and (0,300) give (100,100).
@@ -331,6 +336,7 @@ Partial Public Class maincad
                 ' The fill colour is chosen by YukaZokuSei only when WorkSentakuSyile is 0.
                 ' Otherwise the pale default brush set above is used.
                 If ma.mh.WorkSentakuSyile = 0 Then
+                    myBrush2.Dispose()
                     If ma.mh.YukaZokuSei = 1 Then
                         myBrush2 = New SolidBrush(ColorTranslator.FromOle(RGB(215, 215, 255)))
                     ElseIf ma.mh.YukaZokuSei = 2 Then
@@ -341,6 +347,7 @@ Partial Public Class maincad
                 End If
                 iny.FillPolygon(myBrush2, myPolygon, FillMode.Winding)    ' 塗りつぶす場合
             End If
+            myPen1.Dispose()
             myPen1 = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
             iny.DrawPolygon(myPen1, myPolygon)
 
@@ -350,6 +357,7 @@ Partial Public Class maincad
                     If ipi <> ma.ml.kfb() Then
 
                         iny.ScaleTransform(1, -1)
+                        myBrush2.Dispose()
                         myBrush2 = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
                         X(0) = Int((Val(X(0)) + Val(X(1)) + Val(X(2))) / 3)
                         Y(0) = Int((Val(Y(0)) + Val(Y(1)) + Val(Y(2))) / 3)
@@ -363,5 +371,8 @@ Partial Public Class maincad
                 End If
             End If
         End If
+        myFont.Dispose()
+        myPen1.Dispose()
+        myBrush2.Dispose()
     End Sub
 End Class
