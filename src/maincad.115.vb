@@ -16,7 +16,7 @@ Partial Public Class maincad
         Dim sp_xy(4) As Integer           'セグメント点作業領域（４要素－外壁中心線）
         Dim hens As String = ""             '文字列（汎用）
         '------------------------------------------------------------------------------------------------
-        If mh.LineCount = 0 Then Exit Sub
+        If mh.LineCount = 0 Then sakP1.Dispose() : Exit Sub
         For i = 1 To mh.LineCount
             If mh.Kaisu <> 2 And mh.Kaisu <> 3 Then Continue For
             If mh.CadData(i, 8) <> mh.Kaisu - 1 Then Continue For '階図　170612
@@ -49,6 +49,7 @@ Partial Public Class maincad
                 grph.DrawLine(sakP1, sp_xy(1), sp_xy(2), sp_xy(3), sp_xy(4))
             End If
         Next i
+        sakP1.Dispose()
     End Sub
     ''' <summary>
     ''' For each triangle number s, its corners are the first three rows on this floor with kind 5
@@ -75,7 +76,7 @@ Partial Public Class maincad
         Dim lx, ly As Single
         Dim kon2 As SizeF                   '画面上に表示する文字の幅(最大３０００ピクセル）
         '------------------------------------------------------------------------------------------------
-        If mh.LineCount = 0 Or mh.Kaku3Count = 0 Then Exit Sub
+        If mh.LineCount = 0 Or mh.Kaku3Count = 0 Then fo1.Dispose() : iro1.Dispose() : сP1.Dispose() : sFormat.Dispose() : Exit Sub
 
         For s = 1 To mh.Kaku3Count
             ret = 0
@@ -119,6 +120,7 @@ Partial Public Class maincad
                     Else
                         ' The colour comes from column 15 of the third corner row. Values 1 and 2
                         ' have their own colours, and any other value gets the default.
+                        iro1.Dispose()
                         If mh.CadData(e, 15) = 1 Then
                             iro1 = New SolidBrush(ColorTranslator.FromOle(RGB(215, 215, 255)))
                         ElseIf mh.CadData(e, 15) = 2 Then
@@ -140,6 +142,7 @@ Partial Public Class maincad
                     ' second call undoes this flip, so nothing may leave the loop between the two
                     ' calls.
                     grph.ScaleTransform(1.0!, -1.0!)                      'モデル座標系を左右に反転
+                    iro1.Dispose()
                     iro1 = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
 
                     ' Truncated centroid: corners (0,0), (300,0) and (0,600) give (100, 200).
@@ -158,6 +161,7 @@ Partial Public Class maincad
                 End If
             Next e
         Next s
+        fo1.Dispose() : iro1.Dispose() : сP1.Dispose() : sFormat.Dispose()
     End Sub
     ''' <summary>
     ''' Same walk as the method above, but over tmpCadData and ItijiKaku3Count and with no marking
@@ -182,7 +186,7 @@ Partial Public Class maincad
         Dim iro As New SolidBrush(ColorTranslator.FromOle(RGB(255, 204, 255)))      '表示作業用カラー
         Dim сP As Pen = New Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))  '外周の色
         '------------------------------------------------------------------------------------------------
-        If mh.LineCount <= 0 Or mh.Kaku3Count <= 0 Or mh.ItijiKaku3Count <= 0 Then Exit Sub
+        If mh.LineCount <= 0 Or mh.Kaku3Count <= 0 Or mh.ItijiKaku3Count <= 0 Then fo1.Dispose() : iro.Dispose() : сP.Dispose() : sFormat.Dispose() : Exit Sub
         For s = 1 To mh.ItijiKaku3Count
             ret = 0
             For e = 1 To tmpLineCount
@@ -210,6 +214,7 @@ Partial Public Class maincad
                         sp_bxy(i) = Int(Val(workY(i)))                   'セグメント点４（３角）のY座標値
                     Next i
                     yp = New Point() {New Point(sp_axy(0), sp_bxy(0)), New Point(sp_axy(1), sp_bxy(1)), New Point(sp_axy(2), sp_bxy(2))}
+                    iro.Dispose()
                     iro = New SolidBrush(ColorTranslator.FromOle(RGB(255, 204, 255)))
                     grph.FillPolygon(iro, yp, Drawing2D.FillMode.Winding)
                     grph.DrawPolygon(сP, yp)
@@ -219,6 +224,7 @@ Partial Public Class maincad
                     If mh.SitumeiHyoji = 1 Then Exit For '170623
                     If workText = ml.kfb() Then Exit For
                     grph.ScaleTransform(1.0!, -1.0!)                      'モデル座標系を左右に反転
+                    iro.Dispose()
                     iro = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255)))
 
                     sp_axy(0) = Int((Val(workX(0)) + Val(workX(1)) + Val(workX(2))) / 3)
@@ -233,5 +239,6 @@ Partial Public Class maincad
                 End If
             Next e
         Next s
+        fo1.Dispose() : iro.Dispose() : сP.Dispose() : sFormat.Dispose()
     End Sub
 End Class
