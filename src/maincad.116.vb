@@ -34,7 +34,7 @@ Partial Public Class maincad
         ReDim prePt(3)
         ReDim prePtY(3)
         ' Nothing is drawn without lines or groups.
-        If mh.LineCount = 0 Or mh.Kaku4Count = 0 Then Return
+        If mh.LineCount = 0 Or mh.Kaku4Count = 0 Then ff.Dispose() : b.Dispose() : p.Dispose() : Return
         For ife = 1 To mh.Kaku4Count
             iff = 0
             For ifc = 1 To mh.LineCount
@@ -97,6 +97,7 @@ Partial Public Class maincad
                         Else
                             ' Column 15 of the fourth row picks the fill: 1 light blue, 2 grey,
                             ' anything else pale cyan.
+                            b.Dispose()
                             If mh.CadData(ifc, 15) = 1 Then
                                 b = New SolidBrush(ColorTranslator.FromOle(RGB(215, 215, 255)))
                             ElseIf mh.CadData(ifc, 15) = 2 Then
@@ -118,6 +119,7 @@ Partial Public Class maincad
                                     ' second ScaleTransform(1, -1) below cancels it, so both calls
                                     ' must stay paired or every later drawing is upside down.
                                     iny.ScaleTransform(1, -1)
+                                    b.Dispose()
                                     b = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
                                     ' The label sits at the midpoint of the diagonal from corner 0
                                     ' to corner 2, e.g. (0,0) and (2000,1000) give (1000,500).
@@ -141,6 +143,9 @@ Partial Public Class maincad
                 End If
             Next ifc
         Next ife
+        ff.Dispose()
+        b.Dispose()
+        p.Dispose()
     End Sub
     ''' <summary>
     ''' Same drawing as tpk for provisional areas, reading imz rows 1 to ina instead of CadData, in
@@ -212,6 +217,7 @@ Partial Public Class maincad
                             pts(1) = New Point(prePt(1), prePtY(1))
                             pts(2) = New Point(prePt(2), prePtY(2))
                             pts(3) = New Point(prePt(3), prePtY(3))
+                            b.Dispose()
                             b = New SolidBrush(ColorTranslator.FromOle(RGB(255, 204, 255)))
                             iny.FillPolygon(b, pts, Drawing2D.FillMode.Winding)
                             iny.DrawPolygon(p, pts)
@@ -221,6 +227,7 @@ Partial Public Class maincad
                                 If mh.SitumeiHyoji <> 1 Then
                                     If ipi <> ml.kfb() Then
                                         iny.ScaleTransform(1, -1)
+                                        b.Dispose()
                                         b = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255)))
                                         prePt(0) = Int((Val(imh(0, 0)) + Val(imh(2, 0))) / 2)
                                         prePtY(0) = Int((Val(imh(0, 1)) + Val(imh(2, 1))) / 2)
@@ -238,6 +245,9 @@ Partial Public Class maincad
                 Next ifc
             Next ife
         End If
+        ff.Dispose()
+        b.Dispose()
+        p.Dispose()
     End Sub
 
     ''' <summary>
@@ -271,9 +281,9 @@ Partial Public Class maincad
         ReDim prePt(4)
         ReDim prePtY(4)
         ' Special areas are not drawn at all while this option is selected.
-        If Me.Radio太陽Ｐ.Checked = True Then Return
+        If Me.Radio太陽Ｐ.Checked = True Then ff.Dispose() : b.Dispose() : p.Dispose() : Return
 
-        If mh.LineCount = 0 Or mh.Kaku4Count = 0 Then Return
+        If mh.LineCount = 0 Or mh.Kaku4Count = 0 Then ff.Dispose() : b.Dispose() : p.Dispose() : Return
         For ife = 1 To mh.Kaku4Count
             iff = 0
             For ifc = 1 To mh.LineCount
@@ -325,9 +335,11 @@ Partial Public Class maincad
                         ' With shading on the area is filled. Otherwise dashed red diagonals 0-2
                         ' and 1-3 cross it.
                         If Me.床入力時塗床表示ToolStripMenuItem.Checked = True Then
+                            b.Dispose()
                             b = New SolidBrush(ColorTranslator.FromOle(RGB(245, 255, 255)))
                             iny.FillPolygon(b, pts, Drawing2D.FillMode.Winding)
                         Else
+                            p.Dispose()
                             p = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
                             p.DashStyle = Drawing2D.DashStyle.Dash
                             p.Width = 30
@@ -337,11 +349,13 @@ Partial Public Class maincad
                         End If
                         ' The solid outline is drawn in both cases, over the fill or the crossing
                         ' lines.
+                        p.Dispose()
                         p = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
                         p.DashStyle = Drawing2D.DashStyle.Solid
                         p.Width = 30
                         iny.DrawPolygon(p, pts)
                         iny.ScaleTransform(1, -1)
+                        b.Dispose()
                         b = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
                         prePt(0) = Int((Val(imh(0, 0)) + Val(imh(2, 0))) / 2)
                         prePtY(0) = Int((Val(imh(0, 1)) + Val(imh(2, 1))) / 2)
@@ -356,6 +370,9 @@ Partial Public Class maincad
                 End If
             Next ifc
         Next ife
+        ff.Dispose()
+        b.Dispose()
+        p.Dispose()
     End Sub
 
 End Class
