@@ -36,7 +36,13 @@ Partial Public Class maincad
         ReDim idhj(4)
 
         ' In this mode no room outlines are drawn.
-        If Radio小屋裏.Checked = True Then Exit Sub
+        If Radio小屋裏.Checked = True Then
+            iehj.Dispose()
+            sSituItem.Dispose()
+            ihhj.Dispose()
+            inhj.Dispose()
+            Exit Sub
+        End If
         '計算
         If mh.LineCount <> 0 And mh.Kaku4Count <> 0 Then
             ' 寸法補助線四角の数分実行
@@ -88,10 +94,12 @@ Partial Public Class maincad
                                     konbp = konap
 
                                     If 床入力時塗床表示ToolStripMenuItem.Checked = True Then
+                                        inhj.Dispose()
                                         inhj = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(235, 255, 220)))
                                         iny.FillPolygon(inhj, konap, System.Drawing.Drawing2D.FillMode.Winding)
                                     Else
                                         '寸法補助線
+                                        ihhj.Dispose()
                                         ihhj = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(4, 124, 32)))
                                         ihhj.DashStyle = Drawing2D.DashStyle.Dash
                                         ihhj.Width = 30
@@ -102,6 +110,7 @@ Partial Public Class maincad
 
                                     End If
                                     '多角形描画
+                                    ihhj.Dispose()
                                     ihhj = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(4, 124, 32)))
                                     ihhj.DashStyle = Drawing2D.DashStyle.Solid
                                     ihhj.Width = 30
@@ -109,6 +118,7 @@ Partial Public Class maincad
 
                                     '位置名称表示
                                     iny.ScaleTransform(1, -1)
+                                    inhj.Dispose()
                                     inhj = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(4, 124, 32)))
                                     ' The label sits at the midpoint of the diagonal between
                                     ' vertices 0 and 2, which is the centre for a rectangle.
@@ -133,6 +143,10 @@ Partial Public Class maincad
                 Next
             Next
         End If
+        iehj.Dispose()
+        sSituItem.Dispose()
+        ihhj.Dispose()
+        inhj.Dispose()
     End Sub
     Private Sub thm()
         Dim ithm() As Integer
@@ -218,8 +232,10 @@ Partial Public Class maincad
 
                             Else
                                 If mh.CadData(imhm, 5) = 1 Then
+                                    inhm.Dispose()
                                     inhm = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 255, 235)))
                                 Else
+                                    inhm.Dispose()
                                     inhm = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(245, 255, 245)))
                                 End If
                                 '   白地
@@ -236,6 +252,7 @@ Partial Public Class maincad
 
                                 '位置名称表示　寸法補助線の中間点にNo表示
                                 iny.ScaleTransform(1, -1)
+                                inhm.Dispose()
                                 inhm = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                                 ithm(0) = Int((Val(ios(0)) + Val(ios(2))) / 2)
                                 idhm(0) = Int((Val(iot(0)) + Val(iot(2))) / 2)
@@ -255,6 +272,10 @@ Partial Public Class maincad
                 Next
             Next
         End If
+        iehm.Dispose()
+        sSituItem.Dispose()
+        ihhm.Dispose()
+        inhm.Dispose()
     End Sub
     Private Sub thn()
         Dim wsgn As Double
