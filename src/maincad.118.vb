@@ -41,7 +41,13 @@ Partial Public Class maincad
 
 
         ' With no grid lines nothing is drawn. SinData rows run from 1 to SinCount.
-        If ma.mh.SinCount = 0 Then Exit Sub
+        If ma.mh.SinCount = 0 Then
+            MyFont.Dispose()
+            sf.Dispose()
+            myPen.Dispose()
+            drawBrush.Dispose()
+            Exit Sub
+        End If
 
         '選択寸法算定
         XY_CODE = Int(Me.main_bord.Width / ma.mh.scaleFactor)
@@ -82,15 +88,19 @@ Partial Public Class maincad
             ' Status 9 draws green and 2 red. Any other status keeps the pen and brush of the
             ' previous line, which start as a blue line and a near-white label.
             If ma.mh.SinData(LineNumber, 7) = 9 Then
+                myPen.Dispose()
                 myPen = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(0, 125, 0)))
             End If
             If ma.mh.SinData(LineNumber, 7) = 9 Then
+                drawBrush.Dispose()
                 drawBrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(0, 125, 0)))
             End If
             If ma.mh.SinData(LineNumber, 7) = 2 Then
+                myPen.Dispose()
                 myPen = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0)))
             End If
             If ma.mh.SinData(LineNumber, 7) = 2 Then
+                drawBrush.Dispose()
                 drawBrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0)))
             End If
 
@@ -201,6 +211,8 @@ Partial Public Class maincad
 
             ' Drawn after the loop so it lies over the normal drawing of the same line.
             ' SinWorkLine is a row index into SinData.
+            myPen.Dispose()
+            drawBrush.Dispose()
             myPen = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
             drawBrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
             myPen.DashStyle = Drawing2D.DashStyle.Dash
@@ -283,6 +295,10 @@ Partial Public Class maincad
         End If
         '追加ここまで
 
+        MyFont.Dispose()
+        sf.Dispose()
+        myPen.Dispose()
+        drawBrush.Dispose()
 
     End Sub
 
@@ -319,7 +335,12 @@ Partial Public Class maincad
         drawBrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(245, 255, 255)))
 
 
-        If ma.mh.SinCount = 0 Then Exit Sub
+        If ma.mh.SinCount = 0 Then
+            MyFont.Dispose()
+            sf.Dispose()
+            drawBrush.Dispose()
+            Exit Sub
+        End If
 
         '選択寸法算定
         XY_CODE = Int(Me.main_bord.Width / ma.mh.scaleFactor)
@@ -353,12 +374,14 @@ Partial Public Class maincad
             If ma.mh.SinData(LineNumber, 7) = 9 Then
 
                 ' Only the brush changes. Other statuses keep the previous label colour.
+                drawBrush.Dispose()
                 drawBrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(0, 125, 0)))
 
             End If
 
             If ma.mh.SinData(LineNumber, 7) = 2 Then
 
+                drawBrush.Dispose()
                 drawBrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0)))
 
             End If
@@ -444,6 +467,9 @@ Partial Public Class maincad
 
         Next
 
+        MyFont.Dispose()
+        sf.Dispose()
+        drawBrush.Dispose()
 
     End Sub
 
