@@ -85,6 +85,8 @@ Partial Public Class maincad
             ina = 0
 
             For idx = 1 To ma.mh.SinCount
+                newPen.Dispose()
+                newsolidBrush.Dispose()
 
                 ' Column 0 sets the kind of line. 1 is a vertical line at x = column 1, and 2 is a
                 ' horizontal line at y = column 2. Any other value draws nothing.
@@ -227,6 +229,7 @@ Partial Public Class maincad
                         End If
 
                         Me.iny.ScaleTransform(1, -1)
+                        newsolidBrush.Dispose()
                         newsolidBrush = New System.Drawing.SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
                         size = iny.MeasureString(subname, labelFont, 4000, sf)
                         x = (Int(Val(ma.mh.SinData(idx, 1))) - Math.Round(size.Width / 2, 0))
@@ -364,6 +367,7 @@ UweSaki:
                         End If
 
                         Me.iny.ScaleTransform(1, -1)
+                        newsolidBrush.Dispose()
                         newsolidBrush = New System.Drawing.SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
                         size = iny.MeasureString(subname, labelFont, 4000, sf)
                         x = (leftX + 900)
@@ -382,6 +386,11 @@ UweMatu:
 
             Call tik()
         End If
+
+        newPen.Dispose()
+        newsolidBrush.Dispose()
+        labelFont.Dispose()
+        sf.Dispose()
 
     End Sub
 
