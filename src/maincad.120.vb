@@ -352,6 +352,7 @@ Rtn_Line_Non:
             ' Equal widths leave nothing to draw, and the sub returns before drawing the dimension
             ' lines as well.
             If ma.mh.MaxWidthX1(ma.mh.Kaisu) = ma.mh.MaxWidthX2(ma.mh.Kaisu) Then
+                pn.Dispose()
                 Exit Sub
             ElseIf ma.mh.MaxWidthX1(ma.mh.Kaisu) < ma.mh.MaxWidthX2(ma.mh.Kaisu) Then
                 ' The guide lines sit a quarter and three quarters of the way between the two
@@ -389,6 +390,7 @@ Rtn_Line_Non:
         ElseIf ske = 22 Then    ''Y方向高低差線
 
             If ma.mh.MaxWidthY1(ma.mh.Kaisu) = ma.mh.MaxWidthY2(ma.mh.Kaisu) Then
+                pn.Dispose()
                 Exit Sub
             ElseIf ma.mh.MaxWidthY1(ma.mh.Kaisu) < ma.mh.MaxWidthY2(ma.mh.Kaisu) Then
                 ski = (ma.mh.MaxWidthY2(ma.mh.Kaisu) - ma.mh.MaxWidthY1(ma.mh.Kaisu)) / 4 + ma.mh.MaxWidthY1(ma.mh.Kaisu)
@@ -419,6 +421,7 @@ Rtn_Line_Non:
         End If
 
         If ma.mh.JusokuCount = 0 Then
+            pn.Dispose()
             Exit Sub
         End If
 
@@ -430,6 +433,7 @@ Rtn_Line_Non:
 
         ''要素寸法線
 
+        pn.Dispose()
         pn = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0)))
         pn.DashStyle = Drawing2D.DashStyle.Solid
         pn.Width = 80
@@ -461,6 +465,7 @@ Rtn_Line_Non:
 
         End If
 
+        pn.Dispose()
     End Sub
     Private Sub tcf()
         Dim intA As Integer
