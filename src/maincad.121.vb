@@ -59,15 +59,8 @@ Partial Public Class maincad
                     GoTo SS01
                 End If
             Else
-                ' Diagonal segments need the point strictly inside the bounding box on both axes.
-                If startX <= endX And startX < pointX And endX > pointX Then
-                ElseIf startX >= endX And startX > pointX And endX < pointX Then
-                Else
-                    GoTo SS01
-                End If
-
-                If startY <= endY And startY < pointY And endY > pointY Then
-                ElseIf startY >= endY And startY > pointY And endY < pointY Then
+                ' Diagonal segments need the point's projection strictly inside the segment.
+                If dotProduct > 0 And dotProduct < lengthSquared Then
                 Else
                     GoTo SS01
                 End If
