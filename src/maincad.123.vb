@@ -242,7 +242,7 @@ Partial Public Class maincad
             '---高低床版(水平)に接する床版---
             For kd = 1 To 3
                 If mh.MaxWidthX1(kd) = mh.MaxWidthX2(kd) Then
-                    Exit For
+                    Continue For
                 End If
                 If mh.MaxWidthX1(kd) < mh.MaxWidthX2(kd) Then
                     ioo = ((mh.MaxWidthX2(kd) - mh.MaxWidthX1(kd)) / 4) + mh.MaxWidthX1(kd)
@@ -290,8 +290,8 @@ BALL_BINX:
                     '通過軌跡を求めるfor文
                     mh.TakakuCount = 0
                     ' Builds the part of the polygon on the low side of ioo. Vertices at or below
-                    ' ioo are kept. A vertex beyond ioo is replaced by the point where one of its
-                    ' edges crosses ioo.
+                    ' ioo are kept. A vertex beyond ioo is replaced by the points where its edges
+                    ' cross ioo.
                     For ka = 1 To kc
                         '　点が通過できる軌跡部にある脚点の場合
                         If ioo >= ios(ka) Then
@@ -299,7 +299,20 @@ BALL_BINX:
                             mh.TakakuCount += 1
                             mh.TakakuX(mh.TakakuCount) = ios(ka)
                             mh.TakakuY(mh.TakakuCount) = iot(ka)
-                        ElseIf ioo < ios(ka) And ioo > ios(ka + 1) And ka < kc Then
+                        ElseIf ioo < ios(ka) And ioo > ios(ka - 1) And ka > 1 Then
+                            mh.TakakuCount += 1
+                            mh.TakakuX(mh.TakakuCount) = ioo
+                            If iot(ka - 1) = iot(ka) Then
+                                mh.TakakuY(mh.TakakuCount) = iot(ka)
+                            Else
+                                dx = Math.Abs(ios(ka - 1) - ios(ka))
+                                Length = Math.Abs(ioo - ios(ka))
+                                kax = Length / dx
+                                dx = (iot(ka - 1) - iot(ka))
+                                mh.TakakuY(mh.TakakuCount) = iot(ka) + Fix(dx * kax * 10) / 10
+                            End If
+                        End If
+                        If ioo < ios(ka) And ioo > ios(ka + 1) And ka < kc Then
                             '　点が交点軌跡部にある脚点の場合
                             '　　通過軌跡を１つ増やし、X座標に点のX座標を代入
                             '　　点と点の距離が等しければ現脚点のY座標を代入）
@@ -317,18 +330,6 @@ BALL_BINX:
                                 ' is truncated to 0.1. For an edge from (3000, 500) to (1000, 0)
                                 ' with ioo = 2000: kax = 1000 / 2000 = 0.5, and Y = 500 + Fix(-500
                                 ' × 0.5 × 10) / 10 = 250.
-                                mh.TakakuY(mh.TakakuCount) = iot(ka) + Fix(dx * kax * 10) / 10
-                            End If
-                        ElseIf ioo < ios(ka) And ioo > ios(ka - 1) And ka > 1 Then
-                            mh.TakakuCount += 1
-                            mh.TakakuX(mh.TakakuCount) = ioo
-                            If iot(ka - 1) = iot(ka) Then
-                                mh.TakakuY(mh.TakakuCount) = iot(ka)
-                            Else
-                                dx = Math.Abs(ios(ka - 1) - ios(ka))
-                                Length = Math.Abs(ioo - ios(ka))
-                                kax = Length / dx
-                                dx = (iot(ka - 1) - iot(ka))
                                 mh.TakakuY(mh.TakakuCount) = iot(ka) + Fix(dx * kax * 10) / 10
                             End If
                         End If
@@ -375,7 +376,20 @@ BALL_BIN:
                             mh.TakakuCount += 1
                             mh.TakakuX(mh.TakakuCount) = ios(ka)
                             mh.TakakuY(mh.TakakuCount) = iot(ka)
-                        ElseIf iop > ios(ka) And iop < ios(ka + 1) And ka < kc Then
+                        ElseIf iop > ios(ka) And iop < ios(ka - 1) And ka > 1 Then
+                            mh.TakakuCount += 1
+                            mh.TakakuX(mh.TakakuCount) = iop
+                            If iot(ka - 1) = iot(ka) Then
+                                mh.TakakuY(mh.TakakuCount) = iot(ka)
+                            Else
+                                dx = Math.Abs(ios(ka - 1) - ios(ka))
+                                Length = Math.Abs(iop - ios(ka))
+                                kax = Length / dx
+                                dx = (iot(ka - 1) - iot(ka))
+                                mh.TakakuY(mh.TakakuCount) = iot(ka) + Fix(dx * kax * 10) / 10
+                            End If
+                        End If
+                        If iop > ios(ka) And iop < ios(ka + 1) And ka < kc Then
                             '　点が交点軌跡部にある脚点の場合
                             '　　通過軌跡を１つ増やし、X座標に点のX座標を代入
                             '　　点と点の距離が等しければ現脚点のY座標を代入）
@@ -389,18 +403,6 @@ BALL_BIN:
                                 Length = Math.Abs(iop - ios(ka))
                                 kax = Length / dx
                                 dx = (iot(ka + 1) - iot(ka))
-                                mh.TakakuY(mh.TakakuCount) = iot(ka) + Fix(dx * kax * 10) / 10
-                            End If
-                        ElseIf iop > ios(ka) And iop < ios(ka - 1) And ka > 1 Then
-                            mh.TakakuCount += 1
-                            mh.TakakuX(mh.TakakuCount) = iop
-                            If iot(ka - 1) = iot(ka) Then
-                                mh.TakakuY(mh.TakakuCount) = iot(ka)
-                            Else
-                                dx = Math.Abs(ios(ka - 1) - ios(ka))
-                                Length = Math.Abs(iop - ios(ka))
-                                kax = Length / dx
-                                dx = (iot(ka - 1) - iot(ka))
                                 mh.TakakuY(mh.TakakuCount) = iot(ka) + Fix(dx * kax * 10) / 10
                             End If
                         End If
@@ -426,7 +428,7 @@ BALL_BIN:
             '---高低床版(垂直)に接する床版---
             For kd = 1 To 3
                 If mh.MaxWidthY1(kd) = mh.MaxWidthY2(kd) Then
-                    Exit For
+                    Continue For
                 End If
                 If mh.MaxWidthY1(kd) < mh.MaxWidthY2(kd) Then
                     ioo = ((mh.MaxWidthY2(kd) - mh.MaxWidthY1(kd)) / 4) + mh.MaxWidthY1(kd)
@@ -471,7 +473,20 @@ BALL_BINY:
                             mh.TakakuCount += 1
                             mh.TakakuX(mh.TakakuCount) = ios(ka)
                             mh.TakakuY(mh.TakakuCount) = iot(ka)
-                        ElseIf ioo < iot(ka) And ioo > iot(ka + 1) And ka < kc Then
+                        ElseIf ioo < iot(ka) And ioo > iot(ka - 1) And ka > 1 Then
+                            mh.TakakuCount += 1
+                            mh.TakakuY(mh.TakakuCount) = ioo
+                            If ios(ka - 1) = ios(ka) Then
+                                mh.TakakuX(mh.TakakuCount) = ios(ka)
+                            Else
+                                dx = Math.Abs(iot(ka - 1) - iot(ka))
+                                Length = Math.Abs(ioo - iot(ka))
+                                kax = Length / dx
+                                dx = (ios(ka - 1) - ios(ka))
+                                mh.TakakuX(mh.TakakuCount) = ios(ka) + Fix(dx * kax * 10) / 10
+                            End If
+                        End If
+                        If ioo < iot(ka) And ioo > iot(ka + 1) And ka < kc Then
                             '　点が交点軌跡部にある脚点の場合
                             '　　通過軌跡を１つ増やし、X座標に点のX座標を代入
                             '　　点と点の距離が等しければ現脚点のY座標を代入）
@@ -487,18 +502,6 @@ BALL_BINY:
                                 dx = (ios(ka + 1) - ios(ka))
                                 ' Interpolates X at the crossing of ioo, truncating the offset to
                                 ' 0.1, just as Y is found in the horizontal case.
-                                mh.TakakuX(mh.TakakuCount) = ios(ka) + Fix(dx * kax * 10) / 10
-                            End If
-                        ElseIf ioo < iot(ka) And ioo > iot(ka - 1) And ka > 1 Then
-                            mh.TakakuCount += 1
-                            mh.TakakuY(mh.TakakuCount) = ioo
-                            If ios(ka - 1) = ios(ka) Then
-                                mh.TakakuX(mh.TakakuCount) = ios(ka)
-                            Else
-                                dx = Math.Abs(iot(ka - 1) - iot(ka))
-                                Length = Math.Abs(ioo - iot(ka))
-                                kax = Length / dx
-                                dx = (ios(ka - 1) - ios(ka))
                                 mh.TakakuX(mh.TakakuCount) = ios(ka) + Fix(dx * kax * 10) / 10
                             End If
                         End If
@@ -535,7 +538,20 @@ BALL_BINy2:
                             mh.TakakuCount += 1
                             mh.TakakuX(mh.TakakuCount) = ios(ka)
                             mh.TakakuY(mh.TakakuCount) = iot(ka)
-                        ElseIf iop > iot(ka) And iop < iot(ka + 1) And ka < kc Then
+                        ElseIf iop > iot(ka) And iop < iot(ka - 1) And ka > 1 Then
+                            mh.TakakuCount += 1
+                            mh.TakakuY(mh.TakakuCount) = iop
+                            If ios(ka - 1) = ios(ka) Then
+                                mh.TakakuX(mh.TakakuCount) = ios(ka)
+                            Else
+                                dx = Math.Abs(iot(ka - 1) - iot(ka))
+                                Length = Math.Abs(iop - iot(ka))
+                                kax = Length / dx
+                                dx = (ios(ka - 1) - ios(ka))
+                                mh.TakakuX(mh.TakakuCount) = ios(ka) + Fix(dx * kax * 10) / 10
+                            End If
+                        End If
+                        If iop > iot(ka) And iop < iot(ka + 1) And ka < kc Then
                             '　点が交点軌跡部にある脚点の場合
                             '　　通過軌跡を１つ増やし、X座標に点のX座標を代入
                             '　　点と点の距離が等しければ現脚点のY座標を代入）
@@ -549,18 +565,6 @@ BALL_BINy2:
                                 Length = Math.Abs(iop - iot(ka))
                                 kax = Length / dx
                                 dx = (ios(ka + 1) - ios(ka))
-                                mh.TakakuX(mh.TakakuCount) = ios(ka) + Fix(dx * kax * 10) / 10
-                            End If
-                        ElseIf iop > iot(ka) And iop < iot(ka - 1) And ka > 1 Then
-                            mh.TakakuCount += 1
-                            mh.TakakuY(mh.TakakuCount) = iop
-                            If ios(ka - 1) = ios(ka) Then
-                                mh.TakakuX(mh.TakakuCount) = ios(ka)
-                            Else
-                                dx = Math.Abs(iot(ka - 1) - iot(ka))
-                                Length = Math.Abs(iop - iot(ka))
-                                kax = Length / dx
-                                dx = (ios(ka - 1) - ios(ka))
                                 mh.TakakuX(mh.TakakuCount) = ios(ka) + Fix(dx * kax * 10) / 10
                             End If
                         End If
