@@ -106,8 +106,9 @@ Partial Public Class maincad
                                         End If
                                         Hanc1 = 0
                                         ' A single vertex below the line fills slots 2 and 3. With
-                                        ' two vertices, slot 2 ends up with the higher Y and slot
-                                        ' 3 with the lower.
+                                        ' two vertices, slot 2 ends up with the one whose edge
+                                        ' meets the line at the higher cut point, and slot 3 with
+                                        ' the other.
                                         For HH11 = 0 To 2
                                             If Ymina > PointX(HH11) Then
                                                 If Hanc1 = 0 Then
@@ -117,7 +118,7 @@ Partial Public Class maincad
                                                     Hanr1(3) = PointY(HH11)
                                                     Hanc1 = 1
                                                 ElseIf Hanc1 = 1 Then
-                                                    If Hanr1(2) < PointY(HH11) Then
+                                                    If (PointX(HH11) - Han1(1)) * (Hanr1(2) - Hanr1(1)) - (PointY(HH11) - Hanr1(1)) * (Han1(2) - Han1(1)) > 0 Then
                                                         Han1(2) = PointX(HH11)
                                                         Hanr1(2) = PointY(HH11)
                                                     Else
@@ -168,8 +169,8 @@ Partial Public Class maincad
                                         Hanc1 = 0
                                         For HH11 = 0 To 2
                                             ' Here only vertices strictly above Ymaxa are
-                                            ' collected, with the same slot rule as the lower
-                                            ' quarter.
+                                            ' collected. Slot 2 takes the one whose edge meets
+                                            ' the line at the higher cut point.
                                             If Ymaxa < PointX(HH11) Then
                                                 If Hanc1 = 0 Then
                                                     Han1(2) = PointX(HH11)
@@ -178,7 +179,7 @@ Partial Public Class maincad
                                                     Hanr1(3) = PointY(HH11)
                                                     Hanc1 = 1
                                                 ElseIf Hanc1 = 1 Then
-                                                    If Hanr1(2) < PointY(HH11) Then
+                                                    If (PointX(HH11) - Han1(1)) * (Hanr1(2) - Hanr1(1)) - (PointY(HH11) - Hanr1(1)) * (Han1(2) - Han1(1)) < 0 Then
                                                         Han1(2) = PointX(HH11)
                                                         Hanr1(2) = PointY(HH11)
                                                     Else
@@ -275,9 +276,9 @@ Partial Public Class maincad
                                                     Hanr1(3) = PointY(HH11)
                                                     Hanc1 = 1
                                                 ElseIf Hanc1 = 1 Then
-                                                    ' With two vertices, slot 2 ends up with the higher
-                                                    ' X and slot 3 with the lower.
-                                                    If Han1(2) < PointX(HH11) Then
+                                                    ' With two vertices, slot 2 ends up with the one whose
+                                                    ' edge meets the line at the higher cut point.
+                                                    If (PointX(HH11) - Han1(1)) * (Hanr1(2) - Hanr1(1)) - (PointY(HH11) - Hanr1(1)) * (Han1(2) - Han1(1)) < 0 Then
                                                         Han1(2) = PointX(HH11)
                                                         Hanr1(2) = PointY(HH11)
                                                     Else
@@ -324,7 +325,7 @@ Partial Public Class maincad
                                                     Hanr1(3) = PointY(HH11)
                                                     Hanc1 = 1
                                                 ElseIf Hanc1 = 1 Then
-                                                    If Han1(2) < PointX(HH11) Then
+                                                    If (PointX(HH11) - Han1(1)) * (Hanr1(2) - Hanr1(1)) - (PointY(HH11) - Hanr1(1)) * (Han1(2) - Han1(1)) > 0 Then
                                                         Han1(2) = PointX(HH11)
                                                         Hanr1(2) = PointY(HH11)
                                                     Else
