@@ -440,9 +440,9 @@ Partial Public Class maincad
                                             ' is the smaller-X strip. The sum is halved and
                                             ' truncated to four decimals in the same way as in the
                                             ' storey pass.
-                                            mh.JusikuKaiMenseki1(MK - 1, 0) += Fix(LGO * 10000 / 2) / 10000
+                                            mh.JusikuKaiMenseki1(MK - 1, 0) += Fix(Math.Abs(LGO) * 10000 / 2) / 10000
                                         ElseIf kh = 2 Then
-                                            mh.JusikuKaiMenseki2(MK - 1, 0) += Fix(LGO * 10000 / 2) / 10000
+                                            mh.JusikuKaiMenseki2(MK - 1, 0) += Fix(Math.Abs(LGO) * 10000 / 2) / 10000
                                         End If
                                     ElseIf (((s1x(0) < Quarter1 And s1x(2) < Quarter1) And s1x(3) < Quarter1) And Quarter1 < s1x(1)) Or (((s1x(0) < Quarter1 And s1x(1) < Quarter1) And s1x(3) < Quarter1) And Quarter1 < s1x(2)) Then
                                         Yax = 2
@@ -464,9 +464,9 @@ Partial Public Class maincad
                                             LGO += (XP(donyu + 1) + XP(donyu)) * (YP(donyu + 1) - YP(donyu)) / 1000000
                                         Next
                                         If kh = 1 Then
-                                            mh.JusikuKaiMenseki1(MK - 1, 0) += Fix(LGO * 10000 / 2) / 10000
+                                            mh.JusikuKaiMenseki1(MK - 1, 0) += Fix(Math.Abs(LGO) * 10000 / 2) / 10000
                                         ElseIf kh = 2 Then
-                                            mh.JusikuKaiMenseki2(MK - 1, 0) += Fix(LGO * 10000 / 2) / 10000
+                                            mh.JusikuKaiMenseki2(MK - 1, 0) += Fix(Math.Abs(LGO) * 10000 / 2) / 10000
                                         End If
                                     ElseIf ((((s1x(0) < Quarter1 And s1x(3) < Quarter1) And Quarter1 <= s1x(1)) And Quarter1 <= s1x(2)) Or (((s1x(0) < Quarter1 And s1x(1) < Quarter1) And Quarter1 <= s1x(2)) And Quarter1 <= s1x(3))) Or (((s1x(2) < Quarter1 And s1x(3) < Quarter1) And Quarter1 <= s1x(0)) And Quarter1 <= s1x(1)) Then
                                         Yax = 3
@@ -490,9 +490,9 @@ Partial Public Class maincad
                                             LGO += (XP(donyu + 1) + XP(donyu)) * (YP(donyu + 1) - YP(donyu)) / 1000000
                                         Next
                                         If kh = 1 Then
-                                            mh.JusikuKaiMenseki1(MK - 1, 0) += Fix(LGO * 10000 / 2) / 10000
+                                            mh.JusikuKaiMenseki1(MK - 1, 0) += Fix(Math.Abs(LGO) * 10000 / 2) / 10000
                                         ElseIf kh = 2 Then
-                                            mh.JusikuKaiMenseki2(MK - 1, 0) += Fix(LGO * 10000 / 2) / 10000
+                                            mh.JusikuKaiMenseki2(MK - 1, 0) += Fix(Math.Abs(LGO) * 10000 / 2) / 10000
                                         End If
                                     End If
                                     LGO = 0
@@ -521,9 +521,9 @@ Partial Public Class maincad
                                             LGO += (XP(donyu + 1) + XP(donyu)) * (YP(donyu + 1) - YP(donyu)) / 1000000
                                         Next
                                         If kh = 1 Then
-                                            mh.JusikuKaiMenseki1(MK - 1, 1) += Fix(LGO * 10000 / 2) / 10000
+                                            mh.JusikuKaiMenseki1(MK - 1, 1) += Fix(Math.Abs(LGO) * 10000 / 2) / 10000
                                         ElseIf kh = 2 Then
-                                            mh.JusikuKaiMenseki2(MK - 1, 1) += Fix(LGO * 10000 / 2) / 10000
+                                            mh.JusikuKaiMenseki2(MK - 1, 1) += Fix(Math.Abs(LGO) * 10000 / 2) / 10000
                                         End If
                                     ElseIf (((s1x(0) < Quarter3 And Quarter3 < s1x(1)) And Quarter3 < s1x(2)) And Quarter3 < s1x(3)) Or (((s1x(3) < Quarter3 And Quarter3 < s1x(0)) And Quarter3 < s1x(1)) And Quarter3 < s1x(2)) Then
                                         Yax = 12
@@ -545,9 +545,9 @@ Partial Public Class maincad
                                             LGO += (XP(donyu + 1) + XP(donyu)) * (YP(donyu + 1) - YP(donyu)) / 1000000
                                         Next
                                         If kh = 1 Then
-                                            mh.JusikuKaiMenseki1(MK - 1, 1) += Fix(LGO * 10000 / 2) / 10000
+                                            mh.JusikuKaiMenseki1(MK - 1, 1) += Fix(Math.Abs(LGO) * 10000 / 2) / 10000
                                         ElseIf kh = 2 Then
-                                            mh.JusikuKaiMenseki2(MK - 1, 1) += Fix(LGO * 10000 / 2) / 10000
+                                            mh.JusikuKaiMenseki2(MK - 1, 1) += Fix(Math.Abs(LGO) * 10000 / 2) / 10000
                                         End If
                                     ElseIf ((((s1x(0) <= Quarter3 And s1x(3) <= Quarter3) And Quarter3 < s1x(1)) And Quarter3 < s1x(2)) Or (((s1x(0) <= Quarter3 And s1x(1) <= Quarter3) And Quarter3 < s1x(2)) And Quarter3 < s1x(3))) Or (((s1x(2) <= Quarter3 And s1x(3) <= Quarter3) And Quarter3 < s1x(0)) And Quarter3 < s1x(1)) Then
                                         Yax = 13
@@ -571,9 +571,9 @@ Partial Public Class maincad
                                             LGO += (XP(donyu + 1) + XP(donyu)) * (YP(donyu + 1) - YP(donyu)) / 1000000
                                         Next
                                         If kh = 1 Then
-                                            mh.JusikuKaiMenseki1(MK - 1, 1) += Fix(LGO * 10000 / 2) / 10000
+                                            mh.JusikuKaiMenseki1(MK - 1, 1) += Fix(Math.Abs(LGO) * 10000 / 2) / 10000
                                         ElseIf kh = 2 Then
-                                            mh.JusikuKaiMenseki2(MK - 1, 1) += Fix(LGO * 10000 / 2) / 10000
+                                            mh.JusikuKaiMenseki2(MK - 1, 1) += Fix(Math.Abs(LGO) * 10000 / 2) / 10000
                                         End If
                                     End If
                                 End If
@@ -947,9 +947,9 @@ Partial Public Class maincad
                                             LGO += (XP(donyu + 1) + XP(donyu)) * (YP(donyu + 1) - YP(donyu)) / 1000000
                                         Next
                                         If kh = 1 Then
-                                            mh.JusikuKaiMenseki1(MK - 1, 2) += Fix(LGO * 10000 / 2) / 10000
+                                            mh.JusikuKaiMenseki1(MK - 1, 2) += Fix(Math.Abs(LGO) * 10000 / 2) / 10000
                                         ElseIf kh = 2 Then
-                                            mh.JusikuKaiMenseki2(MK - 1, 2) += Fix(LGO * 10000 / 2) / 10000
+                                            mh.JusikuKaiMenseki2(MK - 1, 2) += Fix(Math.Abs(LGO) * 10000 / 2) / 10000
                                         End If
                                     ElseIf (((s1y(1) < Quarter1 And s1y(2) < Quarter1) And s1y(3) < Quarter1) And Quarter1 < s1y(0)) Or (((s1y(0) < Quarter1 And s1y(2) < Quarter1) And s1y(3) < Quarter1) And Quarter1 < s1y(1)) Then
                                         Yax = 22
@@ -971,9 +971,9 @@ Partial Public Class maincad
                                             LGO += (XP(donyu + 1) + XP(donyu)) * (YP(donyu + 1) - YP(donyu)) / 1000000
                                         Next
                                         If kh = 1 Then
-                                            mh.JusikuKaiMenseki1(MK - 1, 2) += Fix(LGO * 10000 / 2) / 10000
+                                            mh.JusikuKaiMenseki1(MK - 1, 2) += Fix(Math.Abs(LGO) * 10000 / 2) / 10000
                                         ElseIf kh = 2 Then
-                                            mh.JusikuKaiMenseki2(MK - 1, 2) += Fix(LGO * 10000 / 2) / 10000
+                                            mh.JusikuKaiMenseki2(MK - 1, 2) += Fix(Math.Abs(LGO) * 10000 / 2) / 10000
                                         End If
                                     ElseIf ((((s1y(1) < Quarter1 And s1y(2) < Quarter1) And Quarter1 <= s1y(0)) And Quarter1 <= s1y(3)) Or (((s1y(0) < Quarter1 And s1y(3) < Quarter1) And Quarter1 <= s1y(1)) And Quarter1 <= s1y(2))) Or (((s1y(2) < Quarter1 And s1y(3) < Quarter1) And Quarter1 <= s1y(0)) And Quarter1 <= s1y(1)) Then
                                         Yax = 23
@@ -997,9 +997,9 @@ Partial Public Class maincad
                                             LGO += (XP(donyu + 1) + XP(donyu)) * (YP(donyu + 1) - YP(donyu)) / 1000000
                                         Next
                                         If kh = 1 Then
-                                            mh.JusikuKaiMenseki1(MK - 1, 2) += Fix(LGO * 10000 / 2) / 10000
+                                            mh.JusikuKaiMenseki1(MK - 1, 2) += Fix(Math.Abs(LGO) * 10000 / 2) / 10000
                                         ElseIf kh = 2 Then
-                                            mh.JusikuKaiMenseki2(MK - 1, 2) += Fix(LGO * 10000 / 2) / 10000
+                                            mh.JusikuKaiMenseki2(MK - 1, 2) += Fix(Math.Abs(LGO) * 10000 / 2) / 10000
                                         End If
                                     End If
                                     LGO = 0
@@ -1028,9 +1028,9 @@ Partial Public Class maincad
                                             LGO += (XP(donyu + 1) + XP(donyu)) * (YP(donyu + 1) - YP(donyu)) / 1000000
                                         Next
                                         If kh = 1 Then
-                                            mh.JusikuKaiMenseki1(MK - 1, 3) += Fix(LGO * 10000 / 2) / 10000
+                                            mh.JusikuKaiMenseki1(MK - 1, 3) += Fix(Math.Abs(LGO) * 10000 / 2) / 10000
                                         ElseIf kh = 2 Then
-                                            mh.JusikuKaiMenseki2(MK - 1, 3) += Fix(LGO * 10000 / 2) / 10000
+                                            mh.JusikuKaiMenseki2(MK - 1, 3) += Fix(Math.Abs(LGO) * 10000 / 2) / 10000
                                         End If
                                     ElseIf (((s1y(2) < Quarter3 And Quarter3 < s1y(0)) And Quarter3 < s1y(1)) And Quarter3 < s1y(3)) Or (((s1y(3) < Quarter3 And Quarter3 < s1y(0)) And Quarter3 < s1y(1)) And Quarter3 < s1y(2)) Then
                                         Yax = 32
@@ -1052,9 +1052,9 @@ Partial Public Class maincad
                                             LGO += (XP(donyu + 1) + XP(donyu)) * (YP(donyu + 1) - YP(donyu)) / 1000000
                                         Next
                                         If kh = 1 Then
-                                            mh.JusikuKaiMenseki1(MK - 1, 3) += Fix(LGO * 10000 / 2) / 10000
+                                            mh.JusikuKaiMenseki1(MK - 1, 3) += Fix(Math.Abs(LGO) * 10000 / 2) / 10000
                                         ElseIf kh = 2 Then
-                                            mh.JusikuKaiMenseki2(MK - 1, 3) += Fix(LGO * 10000 / 2) / 10000
+                                            mh.JusikuKaiMenseki2(MK - 1, 3) += Fix(Math.Abs(LGO) * 10000 / 2) / 10000
                                         End If
                                     ElseIf ((((s1y(1) <= Quarter3 And s1y(2) <= Quarter3) And Quarter3 < s1y(0)) And Quarter3 < s1y(3)) Or (((s1y(0) <= Quarter3 And s1y(3) <= Quarter3) And Quarter3 < s1y(1)) And Quarter3 < s1y(2))) Or (((s1y(2) <= Quarter3 And s1y(3) <= Quarter3) And Quarter3 < s1y(0)) And Quarter3 < s1y(1)) Then
                                         Yax = 33
@@ -1078,9 +1078,9 @@ Partial Public Class maincad
                                             LGO += (XP(donyu + 1) + XP(donyu)) * (YP(donyu + 1) - YP(donyu)) / 1000000
                                         Next
                                         If kh = 1 Then
-                                            mh.JusikuKaiMenseki1(MK - 1, 3) += Fix(LGO * 10000 / 2) / 10000
+                                            mh.JusikuKaiMenseki1(MK - 1, 3) += Fix(Math.Abs(LGO) * 10000 / 2) / 10000
                                         ElseIf kh = 2 Then
-                                            mh.JusikuKaiMenseki2(MK - 1, 3) += Fix(LGO * 10000 / 2) / 10000
+                                            mh.JusikuKaiMenseki2(MK - 1, 3) += Fix(Math.Abs(LGO) * 10000 / 2) / 10000
                                         End If
                                     End If
                                 End If
