@@ -276,6 +276,8 @@ SkipInsatu:
             btV = mh.SonotaJisinRyoku(1, 0)
         ElseIf bpn = 2 Then
             btV = mh.SonotaJisinRyoku(2, 0)
+        ElseIf bpn = 3 Then
+            btV = mh.JisinRyoku(bpn)
         End If
         textSize = g.MeasureString(btV, myfont, 1000, stringdrawFormat)
         xx = mh.PLeft + 49 - (textSize.Width / 2)
@@ -333,6 +335,8 @@ SkipInsatu2:
             btV = mh.SonotaJisinRyoku(1, 0)
         ElseIf bpn = 2 Then
             btV = mh.SonotaJisinRyoku(2, 0)
+        ElseIf bpn = 3 Then
+            btV = mh.JisinRyoku(bpn)
         End If
         textSize = g.MeasureString(btV, myfont, 1000, stringdrawFormat)
         xx = mh.PLeft + 139 - (textSize.Width / 2)
@@ -586,6 +590,8 @@ SkipInsatu4:
                     Else
                         btV = mh.SonotaJisinRyoku(2, 1)
                     End If
+                ElseIf bpn = 3 Then
+                    btV = mh.JisinRyoku(bpn)
                 End If
                 textSize = g.MeasureString(btV, myfont, 1000, stringdrawFormat)
                 xx = mh.PLeft + 49 - (textSize.Width / 2)
@@ -649,6 +655,8 @@ SkipInsatu4:
                     Else
                         btV = mh.SonotaJisinRyoku(2, 1)
                     End If
+                ElseIf bpn = 3 Then
+                    btV = mh.JisinRyoku(bpn)
                 End If
                 textSize = g.MeasureString(btV, myfont, 1000, stringdrawFormat)
                 xx = mh.PLeft + 139 - (textSize.Width / 2)
