@@ -2141,11 +2141,11 @@ Partial Public Class insatu
             Sy = maincad.Label詳細柱負担２階有効細.Text
             ' Val reads the number at the start of the label text, so "120.5" gives 120.5 and
             ' gets the ΞФ suffix. Empty or non-numeric text gives 0, so it also gets ΞФ.
-            If Val(Sy) <= 150 Then
+            If Val(Sy) < 150 Then
                 Sy = Sy + ml.ΞФ
             ElseIf Val(Sy) = 150 Then
                 Sy = Sy + ml.ΞЧ
-            ElseIf Val(Sy) = 150 Then
+            ElseIf Val(Sy) > 150 Then
                 Sy = Sy + ml.ΞЦ
             End If
             sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
@@ -2178,11 +2178,11 @@ Partial Public Class insatu
         aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
         Sy = maincad.Label詳細柱負担１階有効細.Text
         ' The first storey uses the same slenderness suffix rule as the second.
-        If Val(Sy) <= 150 Then
+        If Val(Sy) < 150 Then
             Sy = Sy + ml.ΞФ
         ElseIf Val(Sy) = 150 Then
             Sy = Sy + ml.ΞЧ
-        ElseIf Val(Sy) = 150 Then
+        ElseIf Val(Sy) > 150 Then
             Sy = Sy + ml.ΞЦ
         End If
         sizesiz = aa.MeasureString(Sy, ff0, 5000, strFormat) '印字する時の縦と横の長さを計算している
