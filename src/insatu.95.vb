@@ -17,6 +17,7 @@ Partial Public Class insatu
         ai.Width = 0.1#
         ag = 12.0#
 
+        ab.Dispose()
         ab = New Font(mh.InsatuFont, ag, FontStyle.Regular)
         btv = ml.sov() ' "伏　図"
         Dim am As SizeF = aa.MeasureString(btv, ab, 5000, al)
@@ -28,6 +29,7 @@ Partial Public Class insatu
 
         ag = 9.0#
 
+        ab.Dispose()
         ab = New Font(mh.InsatuFont, ag, FontStyle.Regular)
         bqx = mh.PTop + 10
         bqy = bqx
@@ -82,6 +84,7 @@ Partial Public Class insatu
         aa.DrawString(btv, ab, Brushes.Black, ajkj, aklj)
 
         ag = 8.0#
+        ab.Dispose()
         ab = New Font(mh.InsatuFont, ag, FontStyle.Regular)
 
         For ac = 0 To 8
@@ -138,6 +141,7 @@ Partial Public Class insatu
         Next
 
         ag = 9.0#
+        ab.Dispose()
         ab = New Font(mh.InsatuFont, ag, FontStyle.Regular)
 
         bqx = bqx + 3.5
@@ -502,6 +506,7 @@ Partial Public Class insatu
         If mh.HiutiUMU(1) = 0 Then
             ' Footnotes are printed only when HiutiUMU(1) is 0. Both lines are placed using the
             ' height measured for lyi.
+            ab.Dispose()
             ab = New Font(mh.InsatuFont, 8, FontStyle.Regular)
             btv = ml.lyi()
             am = aa.MeasureString(btv, ab, 5000, al)
@@ -518,6 +523,9 @@ Partial Public Class insatu
             End If
         End If
 
+        ab.Dispose()
+        ah.Dispose()
+        ai.Dispose()
     End Sub
 
 End Class
