@@ -27,6 +27,9 @@ Partial Class insatu
 
         ' When mh.HiutiUMU(1) is 0, nothing is drawn and bqx is left unchanged.
         If mh.HiutiUMU(1) = 0 Then
+            C_Font.Dispose()
+            p1.Dispose()
+            B.Dispose()
             Exit Sub
         End If
 
@@ -40,6 +43,7 @@ Partial Class insatu
         End If
 
         moziFontSize = 12
+        C_Font.Dispose()
         C_Font = New Font(mh.InsatuFont, moziFontSize, FontStyle.Regular)
         btv = ml.sov
 
@@ -70,6 +74,7 @@ lb_lb2:
 lb_lb3:
         bqx = bqx + 3.5#
         moziFontSize = 9
+        C_Font.Dispose()
         C_Font = New Font(mh.InsatuFont, moziFontSize, FontStyle.Regular)
 
         btv = ml.sow
@@ -126,6 +131,7 @@ lb_lb3:
         g.DrawString(btv, C_Font, Brushes.Black, moziX, moziY)
 
         moziFontSize = 8
+        C_Font.Dispose()
         C_Font = New Font(mh.InsatuFont, moziFontSize, FontStyle.Regular)
 
         For i = 0 To 8
@@ -191,6 +197,7 @@ lb_lb3:
         Next
 
         moziFontSize = 9
+        C_Font.Dispose()
         C_Font = New Font(mh.InsatuFont, moziFontSize, FontStyle.Regular)
 
         bqx = bqx + 3.5#
@@ -573,6 +580,7 @@ lb_lb5:
         Next
 
 
+        C_Font.Dispose()
         C_Font = New Font(mh.InsatuFont, 8, FontStyle.Regular)
         btv = ml.lyi
         ' Only the height of ml.lyi is used; it spaces the footnote lines that follow.
@@ -591,6 +599,9 @@ lb_lb5:
             g.DrawString(btv, C_Font, Brushes.Black, moziX, moziY)
         End If
 
+        C_Font.Dispose()
+        p1.Dispose()
+        B.Dispose()
     End Sub
 
 End Class
