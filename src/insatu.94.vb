@@ -146,14 +146,14 @@ Partial Public Class insatu
             If i1 = 7 Then btv = ml.spb()
             If i1 = 8 Then btv = ml.mab()
             If i1 = 9 Then btv = ml.lsc()
-            re = g.MeasureString(btv, fo, 3000, f1)
-            X1 = ma.mh.PLeft + 18.5 + i1 * 17 - re.Width / 2
-            Y1 = bqx - re.Height / 2
             ' Only the text before the first ml.luy() is printed in this row; text without it is
             ' printed whole.
             If InStr(btv, ml.luy()) > 0 Then
                 btv = Strings.Left(btv, InStr(btv, ml.luy()) - 1)
             End If
+            re = g.MeasureString(btv, fo, 3000, f1)
+            X1 = ma.mh.PLeft + 18.5 + i1 * 17 - re.Width / 2
+            Y1 = bqx - re.Height / 2
             g.DrawString(btv, fo, Brushes.Black, X1, Y1)
         Next
         ff = 9
