@@ -242,6 +242,8 @@ Partial Module mh
                     KenkokuSetugo2(I, 7) = 4
                 ElseIf (KenkokuSetugo2(I, 3) = 37 Or KenkokuSetugo2(I, 3) = 38) And ((KenkokuSetugo2(I, 28) = 2 And (KenkokuSetugo2(I, 5) = 40 Or KenkokuSetugo2(I, 5) = 41)) Or (KenkokuSetugo2(I, 28) = 2.5 And (KenkokuSetugo2(I, 5) = 42 Or KenkokuSetugo2(I, 5) = 43))) Then
                     KenkokuSetugo2(I, 7) = 2
+                ElseIf (KenkokuSetugo2(I, 28) = 2 And (KenkokuSetugo2(I, 5) = 40 Or KenkokuSetugo2(I, 5) = 41)) Or (KenkokuSetugo2(I, 28) = 2.5 And (KenkokuSetugo2(I, 5) = 42 Or KenkokuSetugo2(I, 5) = 43)) Then
+                    KenkokuSetugo2(I, 7) = 0.5
                 ElseIf (KenkokuSetugo2(I, 3) = 37 Or KenkokuSetugo2(I, 3) = 38) Or ((KenkokuSetugo2(I, 28) = 4 And (KenkokuSetugo2(I, 5) = 40 Or KenkokuSetugo2(I, 5) = 41)) Or (KenkokuSetugo2(I, 28) = 4.5 And (KenkokuSetugo2(I, 5) = 42 Or KenkokuSetugo2(I, 5) = 43))) Then
                     KenkokuSetugo2(I, 7) = 2.5
                 Else
@@ -268,6 +270,8 @@ Partial Module mh
                     KenkokuSetugo2(I, 7) = 4
                 ElseIf (KenkokuSetugo2(I, 5) = 37 Or KenkokuSetugo2(I, 5) = 38) And ((KenkokuSetugo2(I, 27) = 2 And (KenkokuSetugo2(I, 3) = 40 Or KenkokuSetugo2(I, 3) = 41)) Or (KenkokuSetugo2(I, 27) = 2.5 And (KenkokuSetugo2(I, 3) = 42 Or KenkokuSetugo2(I, 3) = 43))) Then
                     KenkokuSetugo2(I, 7) = 2
+                ElseIf (KenkokuSetugo2(I, 27) = 2 And (KenkokuSetugo2(I, 3) = 40 Or KenkokuSetugo2(I, 3) = 41)) Or (KenkokuSetugo2(I, 27) = 2.5 And (KenkokuSetugo2(I, 3) = 42 Or KenkokuSetugo2(I, 3) = 43)) Then
+                    KenkokuSetugo2(I, 7) = 0.5
                 ElseIf (KenkokuSetugo2(I, 5) = 37 Or KenkokuSetugo2(I, 5) = 38) Or ((KenkokuSetugo2(I, 27) = 4 And (KenkokuSetugo2(I, 3) = 40 Or KenkokuSetugo2(I, 3) = 41)) Or (KenkokuSetugo2(I, 27) = 4.5 And (KenkokuSetugo2(I, 3) = 42 Or KenkokuSetugo2(I, 3) = 43))) Then
                     KenkokuSetugo2(I, 7) = 2.5
                 Else
