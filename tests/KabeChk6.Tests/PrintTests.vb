@@ -120,6 +120,28 @@ Public Class PrintTests
            End Sub)
     End Sub
 
+    ' The first wall-quantity detail page (納まり詳細描画1) of floor 3 with no areas: every cell is the
+    ' same whatever the floor's coefficient JisinRyoku(3) but the coefficient column, so two
+    ' coefficients give two different pages. (Page 2 pads through LenB, a hidden encoding name.)
+    <Fact>
+    Public Sub DetailPageShowsTheThirdFloorCoefficient()
+        Ui(Sub()
+               Dim p As New KabeChk6.insatu()
+               SetField(p, "bpn", 3) : SetField(p, "boz", 40)
+               Dim drawn As New List(Of Byte())
+               For Each k In {0.2, 0.3}
+                   mh.JisinRyoku(3) = k : SetField(p, "btv", "")
+                   Using b As New Bitmap(800, 1200), g = Graphics.FromImage(b), m As New MemoryStream()
+                       g.PageUnit = GraphicsUnit.Millimeter
+                       Invoke(p, "納まり詳細描画1", g)
+                       b.Save(m, Imaging.ImageFormat.Png) : drawn.Add(m.ToArray())
+                   End Using
+               Next
+               p.Dispose()
+               Assert.NotEqual(drawn(0), drawn(1))
+           End Sub)
+    End Sub
+
     ' The preview's print button prints the document the set handed over (PrintDocument4) to the
     ' default printer, a CUPS PDF queue (.ci/run sets it up).
     <Fact>
