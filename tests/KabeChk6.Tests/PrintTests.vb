@@ -142,6 +142,34 @@ Public Class PrintTests
            End Sub)
     End Sub
 
+    ' The N-value page (N値計算描画) with custom axis names: column X1 has a name, column X2's number
+    ' none, so X2's heading is as blank as that of a column with no axis text.
+    <Fact>
+    Public Sub NValuePageLeavesAnUnnamedAxisBlank()
+        Ui(Sub()
+               Dim f = MainWindow()
+               Dim p As New KabeChk6.insatu()
+               f.任意軸名ToolStripMenuItem.Checked = True
+               SetField(p, "bpn", 1) : SetField(p, "bqg", 0)
+               mh.HyoList1Count = 2 : mh.HyoList2Count = 1 : mh.SinCount = 1
+               mh.SinData(1, 0) = 1 : mh.SinData(1, 9) = 1 : mh.SinData(1, 18) = "A"
+               mh.SetugoKekka1(2, 1) = "X1"
+               For i = 0 To 5 : mh.HDhyojiChk(i) = 0 : Next   ' no grade band marked (a setting, hidden by default)
+               Dim drawn As New List(Of Byte())
+               For Each x2 In {"X2", ""}
+                   mh.SetugoKekka1(3, 1) = x2
+                   Using b As New Bitmap(800, 1200), g = Graphics.FromImage(b), m As New MemoryStream()
+                       g.PageUnit = GraphicsUnit.Millimeter
+                       Invoke(p, "N値計算描画", g)
+                       b.Save(m, Imaging.ImageFormat.Png) : drawn.Add(m.ToArray())
+                   End Using
+               Next
+               f.任意軸名ToolStripMenuItem.Checked = False : mh.SinCount = 0
+               p.Dispose()
+               Assert.Equal(drawn(0), drawn(1))
+           End Sub)
+    End Sub
+
     ' The preview's print button prints the document the set handed over (PrintDocument4) to the
     ' default printer, a CUPS PDF queue (.ci/run sets it up).
     <Fact>
