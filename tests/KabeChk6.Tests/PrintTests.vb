@@ -184,4 +184,20 @@ Public Class PrintTests
                Assert.Equal(previewed, printed)
            End Sub)
     End Sub
+
+    ' The semi-bearing wall page (準耐力壁等描画) with none of the optional rows 2-6: the table's
+    ' bottom rule sits under the fixed rows, PTop+70, with no empty band for a skipped row 6.
+    <Fact>
+    Public Sub SemiBearingWallTableEndsAtItsLastRow()
+        Ui(Sub()
+               mh.PLeft = 0 : mh.PTop = 0 : mh.Kaidate = 0
+               For row = 2 To 6
+                   mh.MenZaiSeino(row, 0) = "" : mh.MenZaiSeino(row, 1) = 0
+               Next
+               Using p As New KabeChk6.insatu(), page As New Bitmap(800, 1200), g = Graphics.FromImage(page)
+                   Invoke(p, "準耐力壁等描画", g)
+                   Assert.Equal(70.0F, CSng(GetField(p, "bqx")))
+               End Using
+           End Sub)
+    End Sub
 End Class
