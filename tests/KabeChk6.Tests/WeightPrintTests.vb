@@ -73,6 +73,31 @@ Public Class WeightPrintTests
            End Sub)
     End Sub
 
+    ' Column load (mode 20), single-line delete (tlr): only split lines of the kind chosen with
+    ' Radio柱負担分割1/2 are picked, also after a click made with the other kind.
+    <Fact>
+    Public Sub SplitLineDeletePicksOnlyTheChosenKind()
+        Ui(Sub()
+               Dim f = Fresh()
+               mh.Kaisu = 1 : mh.Gosa = 20 : mh.WorkSentakuSyile = 20 : mh.WorkStyle = 1
+               ' Kind 1 along y = 0 and kind 2 along y = 15, both 1000 long on floor 1.
+               Array.Clear(mh.BunkatuData, 0, mh.BunkatuData.Length) : mh.BunkatuCount = 2
+               For r = 0 To 1
+                   mh.BunkatuData(r, 0) = 1 : mh.BunkatuData(r, 2) = r * 15 : mh.BunkatuData(r, 3) = 1000
+                   mh.BunkatuData(r, 4) = r * 15 : mh.BunkatuData(r, 7) = r + 1
+               Next
+               ' A kind-1 click far from both lines deletes nothing.
+               mh.HasiraHutanChk = 1 : SetField(f, "imq", 500.0) : SetField(f, "imr", 500.0)
+               Invoke(f, "tlr")
+               Assert.Equal(2, mh.BunkatuCount)
+               ' A kind-2 click at y = 5 deletes the kind-2 line, though the kind-1 line is nearer.
+               mh.HasiraHutanChk = 2 : SetField(f, "imr", 5.0)
+               Invoke(f, "tlr")
+               Assert.Equal(1, mh.BunkatuCount)
+               Assert.Equal(1, CInt(mh.BunkatuData(0, 7)))
+           End Sub)
+    End Sub
+
     <Fact>
     Public Sub MatFoundationHorizontalLoad()
         Ui(Sub()
