@@ -91,6 +91,27 @@ Public Class CalcRuleTests
            End Sub)
     End Sub
 
+    ' tcj, a triangle's part in the low-X strip (quarter line x 2000 of 0..8000): corners (3000, 0),
+    ' (0, 3000), (1900, 2000); its edges cross the line at y 1000 and 1818.2, so the part is
+    ' (2000, 1000), (2000, 1818.2), (1900, 2000), (0, 3000): 0.9409 m², × 0.4 = 0.3763 -> 0.38.
+    <Fact>
+    Public Sub QuarterStripTrianglePart()
+        Ui(Sub()
+               Dim f = MainWindow()
+               mh.LineCount = 0 : mh.Kaku3Count = 1
+               For Each t As Array In {mh.JusikuBalMenseki, mh.MaxWidthX1, mh.MaxWidthX2, mh.MaxWidthY1, mh.MaxWidthY2}
+                   Array.Clear(t, 0, t.Length)
+               Next
+               mh.MaxWidthX2(1) = 8000
+               For Each p In {({3000, 0}), ({0, 3000}), ({1900, 2000})}
+                   CheckTests.Row(5, p(0), p(1), 0, 0, 1, 1)
+                   mh.CadData(mh.LineCount, 5) = ma.ml.Text1()
+               Next
+               Invoke(f, "tcj")
+               Assert.Equal(0.38, CDbl(mh.JusikuBalMenseki(1, 0)), 6)
+           End Sub)
+    End Sub
+
     ' SetugoKeisanAll on two joints of one line with no beams: N = width × 0.5 less 0.6 (T) and
     ' less 1 (C), summed, then the fitting size from the N value's band. Rows are marked as the
     ' program marks them (column 15 = ml.lnv).
