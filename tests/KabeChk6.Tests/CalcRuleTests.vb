@@ -112,6 +112,26 @@ Public Class CalcRuleTests
            End Sub)
     End Sub
 
+    ' tci, the same triangle as a polygonal slab with its corner beyond the line in the middle of
+    ' the outline: both its edges are cut, 0.9409 m² -> 0.94 (no 0.4 factor for slabs).
+    <Fact>
+    Public Sub QuarterStripPolygonSlabPart()
+        Ui(Sub()
+               Dim f = MainWindow()
+               mh.LineCount = 0 : mh.Kaku4Count = 0 : mh.TakakuYukaCount = 1
+               For Each t As Array In {mh.JusikuBalMenseki, mh.MaxWidthX1, mh.MaxWidthX2, mh.MaxWidthY1, mh.MaxWidthY2}
+                   Array.Clear(t, 0, t.Length)
+               Next
+               mh.MaxWidthX2(1) = 8000
+               For Each p In {({0, 3000}), ({3000, 0}), ({1900, 2000})}
+                   CheckTests.Row(500, p(0), p(1), 0, 0, 1, 1)
+                   mh.CadData(mh.LineCount, 5) = ma.ml.ҹ()
+               Next
+               Invoke(f, "tci")
+               Assert.Equal(0.94, CDbl(mh.JusikuBalMenseki(1, 0)), 6)
+           End Sub)
+    End Sub
+
     ' SetugoKeisanAll on two joints of one line with no beams: N = width × 0.5 less 0.6 (T) and
     ' less 1 (C), summed, then the fitting size from the N value's band. Rows are marked as the
     ' program marks them (column 15 = ml.lnv).
