@@ -164,6 +164,16 @@ Public Class CalcRuleTests
                mh.KenkokuSetugo1(1, 10) = 0
                mh.N1N2Keisan()
                Assert.Equal(-0.209, CDbl(mh.KenkokuSetugo1(1, 11)), 5)
+               ' Seam adjustment (column 7) by the sum rule: high 2, middle 0.5, low 0 a side;
+               ' 40/41 are high at 4 and low at 2, 42/43 at 4.5 and 2.5. 40 (4) with 42 (4.5) is 4,
+               ' in both tables.
+               mh.KenkokuSetugoCount = 1
+               For Each t In {mh.KenkokuSetugo1, mh.KenkokuSetugo2}
+                   t(1, 3) = 40 : t(1, 27) = 4 : t(1, 5) = 42 : t(1, 28) = 4.5
+               Next
+               mh.SetugoKeisanAllahosei2()
+               Assert.Equal(4.0, CDbl(mh.KenkokuSetugo1(1, 7)))
+               Assert.Equal(4.0, CDbl(mh.KenkokuSetugo2(1, 7)))
            End Sub)
     End Sub
 
