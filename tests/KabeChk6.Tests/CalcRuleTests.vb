@@ -201,6 +201,16 @@ Public Class CalcRuleTests
                mh.YukaBairituKeisan1X(0, 7) = 28
                mh.HiutiSiyoBangoSantei()
                Assert.Equal(1, CInt(mh.HiutiSiyoBango(8)))
+               ' YukaBairituHojoSantei: one row per floor section with field 14 set, at most the
+               ' table's 20 rows; 21 sections still count 20. (Fields 12 and 15 are left empty: with
+               ' the stand-in's empty ml.khh their splitting would run past the text.)
+               mh.LineCount = 0 : mh.Kaidate = 0 : mh.YukaKukakuCount = 21
+               For n = 1 To 21
+                   CheckTests.Row(14, 0, 0, 910, 0, 1, n)
+                   mh.CadData(n, 6) = 1 : mh.CadData(n, 14) = "1" : mh.CadData(n, 12) = "" : mh.CadData(n, 15) = ""
+               Next
+               mh.YukaBairituHojoSantei()
+               Assert.Equal(20, CInt(mh.YukaBaiHojoCount1))
            End Sub)
     End Sub
 
