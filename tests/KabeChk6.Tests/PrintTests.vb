@@ -120,6 +120,16 @@ Public Class PrintTests
            End Sub)
     End Sub
 
+    ' One page drawn by the named routine on an 800 × 1200 bitmap in millimetres, as PNG bytes.
+    Private Shared Function PagePng(p As KabeChk6.insatu, routine As String) As Byte()
+        Using b As New Bitmap(800, 1200), g = Graphics.FromImage(b), m As New MemoryStream()
+            g.PageUnit = GraphicsUnit.Millimeter
+            Invoke(p, routine, g)
+            b.Save(m, Imaging.ImageFormat.Png)
+            Return m.ToArray()
+        End Using
+    End Function
+
     ' The first wall-quantity detail page (納まり詳細描画1) of floor 3 with no areas: every cell is the
     ' same whatever the floor's coefficient JisinRyoku(3) but the coefficient column, so two
     ' coefficients give two different pages. (Page 2 pads through LenB, a hidden encoding name.)
@@ -131,11 +141,7 @@ Public Class PrintTests
                Dim drawn As New List(Of Byte())
                For Each k In {0.2, 0.3}
                    mh.JisinRyoku(3) = k : SetField(p, "btv", "")
-                   Using b As New Bitmap(800, 1200), g = Graphics.FromImage(b), m As New MemoryStream()
-                       g.PageUnit = GraphicsUnit.Millimeter
-                       Invoke(p, "納まり詳細描画1", g)
-                       b.Save(m, Imaging.ImageFormat.Png) : drawn.Add(m.ToArray())
-                   End Using
+                   drawn.Add(PagePng(p, "納まり詳細描画1"))
                Next
                p.Dispose()
                Assert.NotEqual(drawn(0), drawn(1))
@@ -158,11 +164,7 @@ Public Class PrintTests
                Dim drawn As New List(Of Byte())
                For Each x2 In {"X2", ""}
                    mh.SetugoKekka1(3, 1) = x2
-                   Using b As New Bitmap(800, 1200), g = Graphics.FromImage(b), m As New MemoryStream()
-                       g.PageUnit = GraphicsUnit.Millimeter
-                       Invoke(p, "N値計算描画", g)
-                       b.Save(m, Imaging.ImageFormat.Png) : drawn.Add(m.ToArray())
-                   End Using
+                   drawn.Add(PagePng(p, "N値計算描画"))
                Next
                f.任意軸名ToolStripMenuItem.Checked = False : mh.SinCount = 0
                p.Dispose()
