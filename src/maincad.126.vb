@@ -265,7 +265,7 @@ Partial Public Class maincad
 										' area of 0.5. Vertex order sets the sign.
 										JBPY3 = JBPY3 + (((JBPY2(ii + 1) + JBPY2(ii)) * (JBPX2(ii + 1) - JBPX2(ii))) / 1000000)
 									Next
-									ma.mh.JusikuBalMenseki(JD, 0) = ma.mh.JusikuBalMenseki(JD, 0) + (Fix(0.4 * System.Math.Sqrt(JBPY3) * 10000 / 2) / 10000)
+									ma.mh.JusikuBalMenseki(JD, 0) = ma.mh.JusikuBalMenseki(JD, 0) + (Fix(0.4 * System.Math.Abs(CDbl(JBPY3)) * 10000 / 2) / 10000)
 								ElseIf (CornerX(0) < QuarterLow And CornerX(2) < QuarterLow And CornerX(3) < QuarterLow And QuarterLow < CornerX(1)) Or (CornerX(0) < QuarterLow And CornerX(1) < QuarterLow And CornerX(3) < QuarterLow And QuarterLow < CornerX(2)) Then
 									' Three corners below QuarterLow and one above. The strip part
 									' is a pentagon of two cross points plus three corners, closed
@@ -298,7 +298,7 @@ Partial Public Class maincad
 									For ii = 0 To 4
 										JBPY3 = JBPY3 + (((JBPY2(ii + 1) + JBPY2(ii)) * (JBPX2(ii + 1) - JBPX2(ii))) / 1000000)
 									Next
-									ma.mh.JusikuBalMenseki(JD, 0) = ma.mh.JusikuBalMenseki(JD, 0) + (Fix(0.4 * System.Math.Sqrt(JBPY3) * 10000 / 2) / 10000)
+									ma.mh.JusikuBalMenseki(JD, 0) = ma.mh.JusikuBalMenseki(JD, 0) + (Fix(0.4 * System.Math.Abs(CDbl(JBPY3)) * 10000 / 2) / 10000)
 								ElseIf (CornerX(0) < QuarterLow And CornerX(3) < QuarterLow And QuarterLow <= CornerX(1) And QuarterLow <= CornerX(2)) Or (CornerX(0) < QuarterLow And CornerX(1) < QuarterLow And QuarterLow <= CornerX(2) And QuarterLow <= CornerX(3)) Or (CornerX(2) < QuarterLow And CornerX(3) < QuarterLow And QuarterLow <= CornerX(0) And QuarterLow <= CornerX(1)) Then
 									' Two corners below QuarterLow. The strip part is a
 									' quadrilateral of two cross points and two corners, closed at
@@ -334,7 +334,7 @@ Partial Public Class maincad
 									For ii = 0 To 3
 										JBPY3 = JBPY3 + (((JBPY2(ii + 1) + JBPY2(ii)) * (JBPX2(ii + 1) - JBPX2(ii))) / 1000000)
 									Next
-									ma.mh.JusikuBalMenseki(JD, 0) = ma.mh.JusikuBalMenseki(JD, 0) + (Fix(0.4 * System.Math.Sqrt(JBPY3) * 10000 / 2) / 10000)
+									ma.mh.JusikuBalMenseki(JD, 0) = ma.mh.JusikuBalMenseki(JD, 0) + (Fix(0.4 * System.Math.Abs(CDbl(JBPY3)) * 10000 / 2) / 10000)
 								End If
 								' Cleared so the low strip's value is not carried into the high
 								' strip total.
@@ -369,7 +369,7 @@ Partial Public Class maincad
 									For ii = 0 To 2
 										JBPY3 = JBPY3 + (((JBPY2(ii + 1) + JBPY2(ii)) * (JBPX2(ii + 1) - JBPX2(ii))) / 1000000)
 									Next
-									ma.mh.JusikuBalMenseki(JD, 1) = ma.mh.JusikuBalMenseki(JD, 1) + (Fix(0.4 * System.Math.Sqrt(JBPY3) * 10000 / 2) / 10000)
+									ma.mh.JusikuBalMenseki(JD, 1) = ma.mh.JusikuBalMenseki(JD, 1) + (Fix(0.4 * System.Math.Abs(CDbl(JBPY3)) * 10000 / 2) / 10000)
 								ElseIf (CornerX(0) < QuarterHigh And QuarterHigh < CornerX(1) And QuarterHigh < CornerX(2) And QuarterHigh < CornerX(3)) Or (CornerX(3) < QuarterHigh And QuarterHigh < CornerX(0) And QuarterHigh < CornerX(1) And QuarterHigh < CornerX(2)) Then
 									CrossPattern = 12
 									CalcCrossPoints()
@@ -399,7 +399,7 @@ Partial Public Class maincad
 									For ii = 0 To 4
 										JBPY3 = JBPY3 + (((JBPY2(ii + 1) + JBPY2(ii)) * (JBPX2(ii + 1) - JBPX2(ii))) / 1000000)
 									Next
-									ma.mh.JusikuBalMenseki(JD, 1) = ma.mh.JusikuBalMenseki(JD, 1) + (Fix(0.4 * System.Math.Sqrt(JBPY3) * 10000 / 2) / 10000)
+									ma.mh.JusikuBalMenseki(JD, 1) = ma.mh.JusikuBalMenseki(JD, 1) + (Fix(0.4 * System.Math.Abs(CDbl(JBPY3)) * 10000 / 2) / 10000)
 								ElseIf (CornerX(0) <= QuarterHigh And CornerX(3) <= QuarterHigh And QuarterHigh < CornerX(1) And QuarterHigh < CornerX(2)) Or (CornerX(0) <= QuarterHigh And CornerX(1) <= QuarterHigh And QuarterHigh < CornerX(2) And QuarterHigh < CornerX(3)) Or (CornerX(2) <= QuarterHigh And CornerX(3) <= QuarterHigh And QuarterHigh < CornerX(0) And QuarterHigh < CornerX(1)) Then
 									CrossPattern = 13
 									CalcCrossPoints()
@@ -432,7 +432,7 @@ Partial Public Class maincad
 									For ii = 0 To 3
 										JBPY3 = JBPY3 + (((JBPY2(ii + 1) + JBPY2(ii)) * (JBPX2(ii + 1) - JBPX2(ii))) / 1000000)
 									Next
-									ma.mh.JusikuBalMenseki(JD, 1) = ma.mh.JusikuBalMenseki(JD, 1) + (Fix(0.4 * System.Math.Sqrt(JBPY3) * 10000 / 2) / 10000)
+									ma.mh.JusikuBalMenseki(JD, 1) = ma.mh.JusikuBalMenseki(JD, 1) + (Fix(0.4 * System.Math.Abs(CDbl(JBPY3)) * 10000 / 2) / 10000)
 								End If
 							End If
 						End If
@@ -623,7 +623,7 @@ Partial Public Class maincad
 									For ii = 0 To 2
 										JBPY3 = JBPY3 + (((JBPY2(ii + 1) + JBPY2(ii)) * (JBPX2(ii + 1) - JBPX2(ii))) / 1000000)
 									Next
-									ma.mh.JusikuBalMenseki(JD, 2) = ma.mh.JusikuBalMenseki(JD, 2) + (Fix(0.4 * System.Math.Sqrt(JBPY3) * 10000 / 2) / 10000)
+									ma.mh.JusikuBalMenseki(JD, 2) = ma.mh.JusikuBalMenseki(JD, 2) + (Fix(0.4 * System.Math.Abs(CDbl(JBPY3)) * 10000 / 2) / 10000)
 								ElseIf (CornerY(1) < QuarterLow And CornerY(2) < QuarterLow And CornerY(3) < QuarterLow And QuarterLow < CornerY(0)) Or (CornerY(0) < QuarterLow And CornerY(2) < QuarterLow And CornerY(3) < QuarterLow And QuarterLow < CornerY(1)) Then
 									CrossPattern = 22
 									CalcCrossPoints()
@@ -653,7 +653,7 @@ Partial Public Class maincad
 									For ii = 0 To 4
 										JBPY3 = JBPY3 + (((JBPY2(ii + 1) + JBPY2(ii)) * (JBPX2(ii + 1) - JBPX2(ii))) / 1000000)
 									Next
-									ma.mh.JusikuBalMenseki(JD, 2) = ma.mh.JusikuBalMenseki(JD, 2) + (Fix(0.4 * System.Math.Sqrt(JBPY3) * 10000 / 2) / 10000)
+									ma.mh.JusikuBalMenseki(JD, 2) = ma.mh.JusikuBalMenseki(JD, 2) + (Fix(0.4 * System.Math.Abs(CDbl(JBPY3)) * 10000 / 2) / 10000)
 								ElseIf (CornerY(1) < QuarterLow And CornerY(2) < QuarterLow And QuarterLow <= CornerY(0) And QuarterLow <= CornerY(3)) Or (CornerY(0) < QuarterLow And CornerY(3) < QuarterLow And QuarterLow <= CornerY(1) And QuarterLow <= CornerY(2)) Or (CornerY(2) < QuarterLow And CornerY(3) < QuarterLow And QuarterLow <= CornerY(0) And QuarterLow <= CornerY(1)) Then
 									CrossPattern = 23
 									CalcCrossPoints()
@@ -686,7 +686,7 @@ Partial Public Class maincad
 									For ii = 0 To 3
 										JBPY3 = JBPY3 + (((JBPY2(ii + 1) + JBPY2(ii)) * (JBPX2(ii + 1) - JBPX2(ii))) / 1000000)
 									Next
-									ma.mh.JusikuBalMenseki(JD, 2) = ma.mh.JusikuBalMenseki(JD, 2) + (Fix(0.4 * System.Math.Sqrt(JBPY3) * 10000 / 2) / 10000)
+									ma.mh.JusikuBalMenseki(JD, 2) = ma.mh.JusikuBalMenseki(JD, 2) + (Fix(0.4 * System.Math.Abs(CDbl(JBPY3)) * 10000 / 2) / 10000)
 								End If
 								' Cleared so the low Y strip's value is not carried into column 3.
 								JBPY3 = 0
@@ -716,7 +716,7 @@ Partial Public Class maincad
 									For ii = 0 To 2
 										JBPY3 = JBPY3 + (((JBPY2(ii + 1) + JBPY2(ii)) * (JBPX2(ii + 1) - JBPX2(ii))) / 1000000)
 									Next
-									ma.mh.JusikuBalMenseki(JD, 3) = ma.mh.JusikuBalMenseki(JD, 3) + (Fix(0.4 * System.Math.Sqrt(JBPY3) * 10000 / 2) / 10000)
+									ma.mh.JusikuBalMenseki(JD, 3) = ma.mh.JusikuBalMenseki(JD, 3) + (Fix(0.4 * System.Math.Abs(CDbl(JBPY3)) * 10000 / 2) / 10000)
 								ElseIf (CornerY(2) < QuarterHigh And QuarterHigh < CornerY(0) And QuarterHigh < CornerY(1) And QuarterHigh < CornerY(3)) Or (CornerY(3) < QuarterHigh And QuarterHigh < CornerY(0) And QuarterHigh < CornerY(1) And QuarterHigh < CornerY(2)) Then
 									CrossPattern = 32
 									CalcCrossPoints()
@@ -746,7 +746,7 @@ Partial Public Class maincad
 									For ii = 0 To 4
 										JBPY3 = JBPY3 + (((JBPY2(ii + 1) + JBPY2(ii)) * (JBPX2(ii + 1) - JBPX2(ii))) / 1000000)
 									Next
-									ma.mh.JusikuBalMenseki(JD, 3) = ma.mh.JusikuBalMenseki(JD, 3) + (Fix(0.4 * System.Math.Sqrt(JBPY3) * 10000 / 2) / 10000)
+									ma.mh.JusikuBalMenseki(JD, 3) = ma.mh.JusikuBalMenseki(JD, 3) + (Fix(0.4 * System.Math.Abs(CDbl(JBPY3)) * 10000 / 2) / 10000)
 								ElseIf (CornerY(1) <= QuarterHigh And CornerY(2) <= QuarterHigh And QuarterHigh < CornerY(0) And QuarterHigh < CornerY(3)) Or (CornerY(0) <= QuarterHigh And CornerY(3) <= QuarterHigh And QuarterHigh < CornerY(1) And QuarterHigh < CornerY(2)) Or (CornerY(2) <= QuarterHigh And CornerY(3) <= QuarterHigh And QuarterHigh < CornerY(0) And QuarterHigh < CornerY(1)) Then
 									CrossPattern = 33
 									CalcCrossPoints()
@@ -779,7 +779,7 @@ Partial Public Class maincad
 									For ii = 0 To 3
 										JBPY3 = JBPY3 + (((JBPY2(ii + 1) + JBPY2(ii)) * (JBPX2(ii + 1) - JBPX2(ii))) / 1000000)
 									Next
-									ma.mh.JusikuBalMenseki(JD, 3) = ma.mh.JusikuBalMenseki(JD, 3) + (Fix(0.4 * System.Math.Sqrt(JBPY3) * 10000 / 2) / 10000)
+									ma.mh.JusikuBalMenseki(JD, 3) = ma.mh.JusikuBalMenseki(JD, 3) + (Fix(0.4 * System.Math.Abs(CDbl(JBPY3)) * 10000 / 2) / 10000)
 								End If
 							End If
 						End If
