@@ -117,6 +117,20 @@ Partial Public Class maincad
                     GoTo 次へ
                 End If
 
+            ElseIf sys = sys2 Then
+
+                If ios(x) <= ios(x + 1) And ios(x) <= ios(4) And ios(4) <= ios(x + 1) Then
+                    ioq(座数) = ios(4)
+                    ior(座数) = iot(4)
+                    座数 = 座数 + 1
+                ElseIf ios(x) > ios(x + 1) And ios(x) > ios(4) And ios(4) > ios(x + 1) Then
+                    ioq(座数) = ios(4)
+                    ior(座数) = iot(4)
+                    座数 = 座数 + 1
+                Else
+                    GoTo 次へ
+                End If
+
             ElseIf ios(x) <= ios(x + 1) And ios(x) <= ios(4) And ios(4) <= ios(x + 1) Then
                 If iot(x) <= iot(x + 1) And iot(x) <= iot(4) And iot(4) <= iot(x + 1) Then
                     ioq(座数) = ios(4)
