@@ -17,9 +17,12 @@ Partial Public Class maincad
         If sub_bord.Width < 10 Then Exit Sub
         If sub_bord.Height < 10 Then Exit Sub
 
+        If ZOOMG IsNot Nothing Then ZOOMG.Dispose()
+        Dim oldImage As Image = sub_bord.Image
         Dim bm As New Bitmap(sub_bord.Width, sub_bord.Height)
         '画用紙を作る
         sub_bord.Image = bm
+        If oldImage IsNot Nothing Then oldImage.Dispose()
         '描画先とするImageオブジェクトを作成する
         ZOOMG = Graphics.FromImage(sub_bord.Image)
         ZOOMG.TextRenderingHint = System.Drawing.Text.TextRenderingHint.AntiAliasGridFit
@@ -53,6 +56,7 @@ Partial Public Class maincad
                 ZOOMG.DrawLine(Pens.Orange, CInt(0), CInt(ZOOMYPSET2), CInt(0), CInt(ZOOMYPSET))
             End If
             Dim ggs As Integer = 1
+            Dim prevPen As Pen
             For i = 1 To 200
 
                 ZOOMXPSET3 = Int(i * Val(mh.GRID))
@@ -61,6 +65,7 @@ Partial Public Class maincad
                 If -ZOOMXPSET3 < ZOOMXPSET And ZOOMXPSET3 > ZOOMXPSET2 Then Exit For
                 ' ggs starts at 1, so odd multiples of GRID are dashed and even multiples solid;
                 ' with GRID 910, dashed lines fall at 910 and 2730, solid ones at 1820 and 3640.
+                prevPen = GridColor1
                 If ggs = 0 Then
                     ggs = 1
                     If mh.GRIDColorUpCHK = True Then
@@ -86,6 +91,7 @@ Partial Public Class maincad
                                 GridColor1 = New Pen(ColorTranslator.FromOle(RGB(122, 122, 122)))
                         End Select
                     End If
+                    If prevPen IsNot GridColor1 Then prevPen.Dispose()
                     GridColor1.DashStyle = System.Drawing.Drawing2D.DashStyle.Solid
                 Else
                     ggs = 0
@@ -99,6 +105,7 @@ Partial Public Class maincad
                         Case 3
                             GridColor1 = New Pen(ColorTranslator.FromOle(RGB(122, 122, 122)))
                     End Select
+                    If prevPen IsNot GridColor1 Then prevPen.Dispose()
                     GridColor1.DashStyle = System.Drawing.Drawing2D.DashStyle.Dash '点線
 
                     ' Below scaleFactor 0.025 the dashed lines are skipped and only every second
@@ -112,6 +119,7 @@ Partial Public Class maincad
             If ZOOMYPSET2 < 0 And ZOOMYPSET > 0 Then
                 ZOOMG.DrawLine(Pens.Orange, CInt(ZOOMXPSET), CInt(0), CInt(ZOOMXPSET2), CInt(0))
             End If
+            prevPen = GridColor1
             Select Case mh.GridColor
                 Case 0
                     GridColor1 = New Pen(ColorTranslator.FromOle(RGB(230, 230, 230)))
@@ -122,6 +130,7 @@ Partial Public Class maincad
                 Case 3
                     GridColor1 = New Pen(ColorTranslator.FromOle(RGB(122, 122, 122)))
             End Select
+            If prevPen IsNot GridColor1 Then prevPen.Dispose()
             GridColor1.DashStyle = System.Drawing.Drawing2D.DashStyle.Dash '点線
 
             ' Dashed lines at floor heights 500 and 3300; Kaidate 1 adds 6300, any other nonzero
@@ -202,6 +211,7 @@ Partial Public Class maincad
         If mh.scaleFactor > 0.04 Then
             Foeyl = Fix(Foeyl * 0.04 / mh.scaleFactor)
         End If
+        drawFont.Dispose()
         drawFont = New Font(ml.kty(), Foeyl, System.Drawing.FontStyle.Regular)
 
         ' Drawn only when height 0 lies inside the frame.
@@ -217,7 +227,7 @@ Partial Public Class maincad
         Dim drawY As Single
         If mh.DXF_HyojiChk Then
         Else
-            If ZOOMXPSET + Grayblack20 < 0 And ZOOMXPSET2 - Grayblack10 > 0 Then
+            If ZOOMXPSET + Grayblack20 < 0 And ZOOMXPSET2 - Grayblack20 > 0 Then
 
                 If mh.JikuHyoji = 2 Or (mh.JikuHyoji = 3 And mh.NanameSinData(mh.NTori, 0) = 4) Then
                     gyoumongrr = ml.nrl()
@@ -282,6 +292,7 @@ Partial Public Class maincad
             Dim ms As Integer = 14
             ' 14 px in drawing units, so the area text keeps its screen size as the zoom changes.
             ms = Int(ms / mh.scaleFactor)
+            drawFont.Dispose()
             drawFont = New Font(ml.kty(), ms, System.Drawing.FontStyle.Bold)
             If mh.JikuHyoji = 1 Then
                 gyoumongrr = ml.oum()
@@ -318,6 +329,7 @@ Partial Public Class maincad
             drawX = ZOOMXPSET + Grayblack20 + 1000
             drawY = 600.0
             ZOOMG.DrawString(gyoumongrr, drawFont, zms, drawX, drawY)
+            zms.Dispose()
             ' Undoes the text flip, leaving Y pointing up as set at the top.
             ZOOMG.ScaleTransform(1.0F, -1.0F)
         Else
@@ -326,6 +338,7 @@ Partial Public Class maincad
                 Foeyl = Fix(Foeyl * 0.04 / mh.scaleFactor)
             End If
 
+            drawFont.Dispose()
             drawFont = New Font(ml.kty(), Foeyl, System.Drawing.FontStyle.Regular)
             ' Ruler values every second grid step, that is at the solid lines; a value is written
             ' only where it falls inside the frame.
@@ -333,7 +346,7 @@ Partial Public Class maincad
 
                 ZOOMXPSET3 = Int(i * Val(mh.GRID) * 2)
                 If -ZOOMXPSET3 < ZOOMXPSET + Grayblack20 And ZOOMXPSET3 > ZOOMXPSET2 - Grayblack20 Then Exit For
-                If ZOOMXPSET3 < ZOOMXPSET2 - Grayblack10 And ZOOMXPSET3 > ZOOMXPSET + Grayblack20 Then
+                If ZOOMXPSET3 < ZOOMXPSET2 - Grayblack20 And ZOOMXPSET3 > ZOOMXPSET + Grayblack20 Then
                     gyoumongrr = ZOOMXPSET3
                     sz = ZOOMG.MeasureString(gyoumongrr, drawFont, 4000, drawvt)
                     drawX = ZOOMXPSET3 - CSng(Math.Round(sz.Width / 2, 0))
@@ -353,6 +366,9 @@ Partial Public Class maincad
             ' Undoes the text flip, leaving Y pointing up as set at the top.
             ZOOMG.ScaleTransform(1.0F, -1.0F)
         End If
+        GridColor1.Dispose()
+        drawFont.Dispose()
+        drawvt.Dispose()
     End Sub
 
 
