@@ -296,8 +296,8 @@ Partial Public Class maincad
         Else
             If mh.FocusCHK Then main_bord.Focus()
         End If
-        ' Focus ends on main_bord whichever branch above ran.
-        main_bord.Focus()
+        ' Outside DXF editing, focus ends on main_bord whichever branch above ran.
+        If Not mh.DXF_HyojiChk Then main_bord.Focus()
     End Sub
 
     ''' <summary>
