@@ -27,7 +27,10 @@ Partial Public Class maincad
 
         Dim canvas As New Bitmap(ritumen_bord.Width, ritumen_bord.Height)
 
+        Dim oldImage As Image = ritumen_bord.Image
         ritumen_bord.Image = canvas
+        If oldImage IsNot Nothing Then oldImage.Dispose()
+        If inz IsNot Nothing Then inz.Dispose()
         inz = Graphics.FromImage(ritumen_bord.Image)
         inz.TextRenderingHint = TextRenderingHint.AntiAliasGridFit        '文字に緩やかなエッジ
 
@@ -116,6 +119,7 @@ Partial Public Class maincad
 
         fontSize = 250
         If ma.mh.scaleFactor > 0.04 Then fontSize = CInt(Fix(fontSize * 0.04 / ma.mh.scaleFactor))
+        If fnt IsNot Nothing Then fnt.Dispose()
         fnt = New Font(ma.ml.kty(), fontSize, FontStyle.Regular)
 
         '孫②高さ文字
@@ -130,7 +134,7 @@ Partial Public Class maincad
         If Not ma.mh.DXF_HyojiChk Then
 
             '孫③
-            If leftX + sideMargin < 0 And rightX - topMargin > 0 Then
+            If leftX + sideMargin < 0 And rightX - sideMargin > 0 Then
                 ' And binds tighter than Or, so JikuHyoji = 2 alone is enough here.
                 If (ma.mh.JikuHyoji = 2) Or
                     (ma.mh.JikuHyoji = 3) And
@@ -206,6 +210,7 @@ Partial Public Class maincad
 
             ' This is a fixed 14 px on screen, with no 0.04 threshold.
             fontSize = CInt(Int(14.0# / ma.mh.scaleFactor))
+            If fnt IsNot Nothing Then fnt.Dispose()
             fnt = New Font(ma.ml.kty(), fontSize, FontStyle.Bold)
 
             If ma.mh.JikuHyoji = 1 Then
@@ -268,12 +273,18 @@ L1:
             ' method.
             inz.ScaleTransform(1, -1)
 
+            greenBrush.Dispose()
+            If fnt IsNot Nothing Then fnt.Dispose()
+            gridPen.Dispose()
+            strFormat.Dispose()
+
             Return
 
         End If
 
         fontSize = 200
         If ma.mh.scaleFactor > 0.04 Then fontSize = CInt(Fix(fontSize * 0.04 / ma.mh.scaleFactor))
+        If fnt IsNot Nothing Then fnt.Dispose()
         fnt = New Font(ma.ml.kty(), fontSize, FontStyle.Regular)
 
         '縦芯寸法（上部）
@@ -282,7 +293,7 @@ L1:
             gridPos = Int(i * Val(ma.mh.GRID) * 2)
             ' The loop stops once both the positive and negative positions lie past the frame.
             If 0 - gridPos < leftX + sideMargin And gridPos > rightX - sideMargin Then Exit For
-            If gridPos < rightX - topMargin And gridPos > leftX + sideMargin Then
+            If gridPos < rightX - sideMargin And gridPos > leftX + sideMargin Then
                 text = gridPos
                 textSize = inz.MeasureString(text, fnt, 4000, strFormat)
                 textX = CSng(gridPos - Math.Round(textSize.Width / 2, 0))
@@ -301,6 +312,10 @@ L1:
         Next
 
         inz.ScaleTransform(1, -1)
+
+        If fnt IsNot Nothing Then fnt.Dispose()
+        gridPen.Dispose()
+        strFormat.Dispose()
 
     End Sub
 
