@@ -677,6 +677,7 @@ Partial Public Class maincad
         inz.DrawString(msg, fnt1, sbr1, ht, vt)
         inz.ScaleTransform(1, -1)
         fontsize = 10 / ma.mh.scaleFactor                  ' スケールに合わせた文字サイズ
+        fnt1.Dispose()
         fnt1 = New Font(ma.ml.kty(), fontsize, FontStyle.Bold)
         ' Labels go on the grid lines crossing the chosen one. With JikuHyoji 1 those are the
         ' lines with SinData(mjt, 0) = 1, placed by their x.
@@ -708,9 +709,11 @@ Partial Public Class maincad
                     ' keeps the colour of the previous label, which starts as the green set for
                     ' the title.
                     If ma.mh.SinData(mjt, 7) = 9 Then
+                        sbr1.Dispose()
                         sbr1 = New SolidBrush(ColorTranslator.FromOle(RGB(0, 125, 0)))
                     End If
                     If ma.mh.SinData(mjt, 7) = 2 Then
+                        sbr1.Dispose()
                         sbr1 = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
                     End If
                     inz.ScaleTransform(1, -1)                                                                           ' 軸名表示 0323
@@ -748,9 +751,11 @@ Partial Public Class maincad
                     End If
 
                     If ma.mh.SinData(mjt, 7) = 9 Then
+                        sbr1.Dispose()
                         sbr1 = New SolidBrush(ColorTranslator.FromOle(RGB(0, 125, 0)))
                     End If
                     If ma.mh.SinData(mjt, 7) = 2 Then
+                        sbr1.Dispose()
                         sbr1 = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
                     End If
                     inz.ScaleTransform(1, -1)                                                                           ' 軸名表示 0323
@@ -763,6 +768,10 @@ Partial Public Class maincad
                 End If
             Next
         End If
+        pen1.Dispose()
+        fnt1.Dispose()
+        stf.Dispose()
+        sbr1.Dispose()
 
     End Sub
 
