@@ -41,6 +41,7 @@ Partial Public Class maincad
         ' Font(String, Single, FontStyle) takes its size in points.
         ff = New Font(ml.kty, fsize, FontStyle.Regular)
         sf = New StringFormat
+        Try
         ' Index 0 stays unused so that kariRec(1) to kariRec(4) line up with columns 1 to 4: x1,
         ' y1, x2, y2.
         ReDim kariRec(4)
@@ -65,56 +66,67 @@ Partial Public Class maincad
         ' forward, both over the background tint. The Ifs are separate, but at most one value can
         ' match.
         If imz(inb, 7) = 10 Then
+            pn.Dispose() : br.Dispose() : br1.Dispose()
             pn = New Pen(ColorTranslator.FromOle(RGB(255, 153, 204)))
             br = New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.BackwardDiagonal, ColorTranslator.FromOle(RGB(255, 153, 204)), ColorTranslator.FromOle(RGB(255, 255, 230)))
             br1 = New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.ForwardDiagonal, ColorTranslator.FromOle(RGB(255, 153, 204)), ColorTranslator.FromOle(RGB(255, 255, 230)))
         End If
         If imz(inb, 7) = 11 Then
+            pn.Dispose() : br.Dispose() : br1.Dispose()
             pn = New Pen(ColorTranslator.FromOle(RGB(153, 102, 50)))
             br = New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.BackwardDiagonal, ColorTranslator.FromOle(RGB(153, 102, 50)), ColorTranslator.FromOle(RGB(255, 255, 230)))
             br1 = New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.ForwardDiagonal, ColorTranslator.FromOle(RGB(153, 102, 50)), ColorTranslator.FromOle(RGB(255, 255, 230)))
         End If
         If imz(inb, 7) = 12 Then
+            pn.Dispose() : br.Dispose() : br1.Dispose()
             pn = New Pen(ColorTranslator.FromOle(RGB(0, 255, 255)))
             br = New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.BackwardDiagonal, ColorTranslator.FromOle(RGB(0, 255, 255)), ColorTranslator.FromOle(RGB(255, 255, 230)))
             br1 = New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.ForwardDiagonal, ColorTranslator.FromOle(RGB(0, 255, 255)), ColorTranslator.FromOle(RGB(255, 255, 230)))
         End If
         If imz(inb, 7) = 13 Then
+            pn.Dispose() : br.Dispose() : br1.Dispose()
             pn = New Pen(ColorTranslator.FromOle(RGB(255, 0, 102)))
             br = New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.BackwardDiagonal, ColorTranslator.FromOle(RGB(255, 0, 102)), ColorTranslator.FromOle(RGB(255, 255, 230)))
             br1 = New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.ForwardDiagonal, ColorTranslator.FromOle(RGB(255, 0, 102)), ColorTranslator.FromOle(RGB(255, 255, 230)))
         End If
         If imz(inb, 7) = 14 Then
+            pn.Dispose() : br.Dispose() : br1.Dispose()
             pn = New Pen(ColorTranslator.FromOle(RGB(51, 255, 51)))
             br = New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.BackwardDiagonal, ColorTranslator.FromOle(RGB(51, 255, 51)), ColorTranslator.FromOle(RGB(255, 255, 230)))
             br1 = New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.ForwardDiagonal, ColorTranslator.FromOle(RGB(51, 255, 51)), ColorTranslator.FromOle(RGB(255, 255, 230)))
         End If
         If imz(inb, 7) = 15 Then
+            pn.Dispose() : br.Dispose() : br1.Dispose()
             pn = New Pen(ColorTranslator.FromOle(RGB(153, 0, 204)))
             br = New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.BackwardDiagonal, ColorTranslator.FromOle(RGB(153, 0, 204)), ColorTranslator.FromOle(RGB(255, 255, 230)))
             br1 = New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.ForwardDiagonal, ColorTranslator.FromOle(RGB(153, 0, 204)), ColorTranslator.FromOle(RGB(255, 255, 230)))
         End If
         If imz(inb, 7) = 16 Then
+            pn.Dispose() : br.Dispose() : br1.Dispose()
             pn = New Pen(ColorTranslator.FromOle(RGB(204, 0, 0)))
             br = New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.BackwardDiagonal, ColorTranslator.FromOle(RGB(204, 0, 0)), ColorTranslator.FromOle(RGB(255, 255, 230)))
             br1 = New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.ForwardDiagonal, ColorTranslator.FromOle(RGB(204, 0, 0)), ColorTranslator.FromOle(RGB(255, 255, 230)))
         End If
         If imz(inb, 7) = 17 Then
+            pn.Dispose() : br.Dispose() : br1.Dispose()
             pn = New Pen(ColorTranslator.FromOle(RGB(0, 102, 50)))
             br = New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.BackwardDiagonal, ColorTranslator.FromOle(RGB(0, 102, 50)), ColorTranslator.FromOle(RGB(255, 255, 230)))
             br1 = New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.ForwardDiagonal, ColorTranslator.FromOle(RGB(0, 102, 50)), ColorTranslator.FromOle(RGB(255, 255, 230)))
         End If
         If imz(inb, 7) = 18 Then
+            pn.Dispose() : br.Dispose() : br1.Dispose()
             pn = New Pen(ColorTranslator.FromOle(RGB(0, 0, 255)))
             br = New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.BackwardDiagonal, ColorTranslator.FromOle(RGB(0, 0, 255)), ColorTranslator.FromOle(RGB(255, 255, 230)))
             br1 = New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.ForwardDiagonal, ColorTranslator.FromOle(RGB(0, 0, 255)), ColorTranslator.FromOle(RGB(255, 255, 230)))
         End If
         If imz(inb, 7) = 19 Then
+            pn.Dispose() : br.Dispose() : br1.Dispose()
             pn = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
             br = New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.BackwardDiagonal, ColorTranslator.FromOle(RGB(255, 0, 0)), ColorTranslator.FromOle(RGB(255, 255, 230)))
             br1 = New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.ForwardDiagonal, ColorTranslator.FromOle(RGB(255, 0, 0)), ColorTranslator.FromOle(RGB(255, 255, 230)))
         End If
         If imz(inb, 7) = 20 Then
+            pn.Dispose() : br.Dispose() : br1.Dispose()
             pn = New Pen(ColorTranslator.FromOle(RGB(119, 119, 119)))
             br = New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.BackwardDiagonal, ColorTranslator.FromOle(RGB(119, 119, 119)), ColorTranslator.FromOle(RGB(255, 255, 230)))
             br1 = New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.ForwardDiagonal, ColorTranslator.FromOle(RGB(119, 119, 119)), ColorTranslator.FromOle(RGB(255, 255, 230)))
@@ -1359,6 +1371,14 @@ Text50:
         zy = -Int((Val(imz(inb, 2)) + Val(imz(inb, 4))) / 2) + Math.Round(s.Height * 1.5, 0)
         inz.DrawString(a1, ff, Brushes.Black, zx, zy)
         inz.ScaleTransform(1, -1)
+        Finally
+            pn.Dispose()
+            brs.Dispose()
+            br.Dispose()
+            br1.Dispose()
+            ff.Dispose()
+            sf.Dispose()
+        End Try
     End Sub
 
 End Class
