@@ -89,6 +89,13 @@ Partial Public Class maincad
         ' A second flip cancels the first, leaving inz as it was for later drawing.
         inz.ScaleTransform(1, -1)
 
+        fp.Dispose()
+        br.Dispose()
+        hb.Dispose()
+        hb2.Dispose()
+        fnt.Dispose()
+        gf.Dispose()
+
     End Sub
     ''' <summary>
     ''' Hands a left click on the board to the routine of the current tool (WorkStyle within the
