@@ -56,6 +56,7 @@ Partial Public Class maincad
         If mh.Kaidate = 2 Then
             '直行・部分
             ShigutiMainBord.Visible = False
+            brus.Dispose()
             Exit Sub
         End If
 
@@ -63,15 +64,17 @@ Partial Public Class maincad
         Dim sf As New StringFormat()
 
         '描画先とするImageオブジェクトを作成する
-        If ShigutiSubBord.Width < 10 Then Exit Sub
-        If ShigutiSubBord.Height < 10 Then Exit Sub
+        If ShigutiSubBord.Width < 10 Then GoTo JmpFree
+        If ShigutiSubBord.Height < 10 Then GoTo JmpFree
 
         ' The width and height checks above keep this size positive, which the Bitmap constructor
         ' requires.
         Dim canvas As New Bitmap(ShigutiSubBord.Width, ShigutiSubBord.Height)
 
         'ImageオブジェクトのGraphicsオブジェクトを作成する
+        Dim oldImage As Image = ShigutiSubBord.Image
         ShigutiSubBord.Image = canvas
+        If oldImage IsNot Nothing Then oldImage.Dispose()
 
         ioa = Graphics.FromImage(ShigutiSubBord.Image)
         ioa.TextRenderingHint = System.Drawing.Text.TextRenderingHint.AntiAliasGridFit
@@ -522,9 +525,9 @@ Jmp1:
         '*****************************************************************************************************************************
         Y0 = Y0 + 10
 
-        If mh.JikuHyoji = 1 And mh.XWidth2(0) = mh.XWidth2(1) And mh.HariXWidth2 = 0 Then
+        If ((mh.JikuHyoji = 1 And mh.HariXWidth2 = 0) Or (mh.JikuHyoji = 3 And mh.NanameSinData(mh.NTori, 0) = 3)) And mh.XWidth2(0) = mh.XWidth2(1) Then
             bar = ml.oru
-        ElseIf mh.JikuHyoji = 2 And mh.YWidth2(0) = mh.YWidth2(1) And mh.HariYWidth2 = 0 Then
+        ElseIf ((mh.JikuHyoji = 2 And mh.HariYWidth2 = 0) Or (mh.JikuHyoji = 3 And mh.NanameSinData(mh.NTori, 0) = 4)) And mh.YWidth2(0) = mh.YWidth2(1) Then
             bar = ml.oru
         Else
             bar = ml.orv
@@ -885,9 +888,9 @@ Jmp7:
         ' Single-table modes end after the first table. The second table, its shading and the
         ' comparison row are drawn only in the other modes.
         If ((mh.JikuHyoji = 1 And mh.HariXWidth2 = 0) Or (mh.JikuHyoji = 3 And mh.NanameSinData(mh.NTori, 0) = 3)) And mh.XWidth2(0) = mh.XWidth2(1) Then
-            Exit Sub
+            GoTo JmpEnd
         ElseIf ((mh.JikuHyoji = 2 And mh.HariYWidth2 = 0) Or (mh.JikuHyoji = 3 And mh.NanameSinData(mh.NTori, 0) = 4)) And mh.YWidth2(0) = mh.YWidth2(1) Then
-            Exit Sub
+            GoTo JmpEnd
         End If
 
 
@@ -1445,6 +1448,12 @@ Jmp31:
             ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
         End If
 
+JmpEnd:
+        ioa.Dispose()
+JmpFree:
+        sf.Dispose()
+        fonts.Dispose()
+        brus.Dispose()
     End Sub
 
 End Class
