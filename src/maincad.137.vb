@@ -95,6 +95,7 @@ Partial Public Class maincad
             iny.DrawLine(peng, tb(0), tc(0), tb(2), tc(2))
             iny.DrawLine(peng, tb(1), tc(1), tb(2), tc(2))
         End If
+        peng.Dispose()
 
     End Sub
 
