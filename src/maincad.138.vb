@@ -99,6 +99,7 @@ Partial Public Class maincad
             iny.DrawLine(kakemonoPen, x1(0), y1(0), x1(4), y1(4))
             iny.DrawLine(kakemonoPen, x1(3), y1(3), x1(4), y1(4))
         End If
+        kakemonoPen.Dispose()
     End Sub
     Private Sub tdf()
         '掛け物シンボルのパスを変更============================================
@@ -204,6 +205,7 @@ Partial Public Class maincad
             iny.DrawLine(kakemonoPen, x1(1), y1(1), x1(2), y1(2))
             iny.DrawLine(kakemonoPen, x1(3), y1(3), x1(4), y1(4))
         End If
+        kakemonoPen.Dispose()
     End Sub
 
 
