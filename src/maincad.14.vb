@@ -576,7 +576,7 @@ Partial Public Class maincad
                     ' below matches, so tkz always runs.
                     If mh.Kaidate = 0 And Val(Text階高平家.Text) > 3500 Then
                         MessageBox.Show(ml.pjg(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
-                    ElseIf mh.Kaidate = 1 And Val(Text階高１階.Text) > 3500 Or Val(Text階高２階.Text) > 3500 Then
+                    ElseIf mh.Kaidate = 1 And (Val(Text階高１階.Text) > 3500 Or Val(Text階高２階.Text) > 3500) Then
                         MessageBox.Show(ml.pjg(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                     End If
                     If (mh.Kaidate = 0 And Val(Text階高平家.Text) <= 3200) Then GoTo 300
@@ -1075,6 +1075,7 @@ Partial Public Class maincad
 
                 ToolStrip斜め軸組.Checked = True
                 ToolStrip斜め軸組.Image = My.Resources.Njiku2
+                ipa = 3
                 ' JikuHyoji 3 keeps the diagonal table out of the X and Y steps in the shared
                 ' table layout.
                 mh.JikuHyoji = 3
