@@ -67,7 +67,7 @@ PP1:
             ' scaleFactor 0.08 gives Fix(250 * 0.04 / 0.08) = 125.
             mojisize = Fix(mojisize * 0.04 / ma.mh.scaleFactor)
         End If
-        mji_font = New Font(ma.ml.kty, mojisize, FontStyle.Regular)
+        mji_font = New Font(ma.ml.kty, Max(mojisize, 1), FontStyle.Regular)
 
         'base grid
         If ma.mh.JikuHyoji = 1 And ma.mh.DxfDataXcount > 0 Then
@@ -75,6 +75,7 @@ PP1:
             For id = 1 To ma.mh.DxfDataXcount
                 ' Colour codes outside 1 to 6 leave the previous entity's pen and brush in use,
                 ' starting from the light grey pen and green brush.
+                If ma.mh.DxfDataX(id, 5) >= 1 And ma.mh.DxfDataX(id, 5) <= 6 Then pz.Dispose() : hb.Dispose()
                 If ma.mh.DxfDataX(id, 5) = 1 Then
                     pz = New Pen(Brushes.Blue)
                     hb = New SolidBrush(Color.Blue)
@@ -109,7 +110,7 @@ PP1:
                 If mji = ma.ml.Λ Then pz.DashStyle = Drawing2D.DashStyle.DashDot
                 If mji = ma.ml.Ι Then pz.DashStyle = Drawing2D.DashStyle.DashDotDot
                 ' DxfLineHaba is indexed from zero, so colour code 1 reads element 0.
-                If ma.mh.DxfLineHaba(ma.mh.DxfDataX(id, 5) - 1) = 1 Then
+                If ma.mh.DxfDataX(id, 5) >= 1 AndAlso ma.mh.DxfLineHaba(ma.mh.DxfDataX(id, 5) - 1) = 1 Then
                     pz.Width = 50
                 Else
                     pz.Width = 1
@@ -137,7 +138,8 @@ PP1:
                     If ma.mh.scaleFactor > 0.04 Then
                         mojisize = Fix(mojisize * 0.04 / ma.mh.scaleFactor)
                     End If
-                    mji_font = New Font(ma.ml.kty, mojisize, FontStyle.Regular)
+                    mji_font.Dispose()
+                    mji_font = New Font(ma.ml.kty, Max(mojisize, 1), FontStyle.Regular)
                     For j = 1 To 2
                         pl(j) = Val(ma.mh.DxfDataX(id, j))
                     Next
@@ -159,6 +161,7 @@ PP1:
             '   yデータで描画
             For id = 1 To ma.mh.DxfDataYcount
                 ' Same rules as the X branch; a change to one branch must be made in the other.
+                If ma.mh.DxfDataY(id, 5) >= 1 And ma.mh.DxfDataY(id, 5) <= 6 Then pz.Dispose() : hb.Dispose()
                 If ma.mh.DxfDataY(id, 5) = 1 Then
                     pz = New Pen(Brushes.Blue)
                     hb = New SolidBrush(Color.Blue)
@@ -190,7 +193,7 @@ PP1:
                 If mji = ma.ml.Α Then pz.DashStyle = Drawing2D.DashStyle.Dot
                 If mji = ma.ml.Λ Then pz.DashStyle = Drawing2D.DashStyle.DashDot
                 If mji = ma.ml.Ι Then pz.DashStyle = Drawing2D.DashStyle.DashDotDot
-                If ma.mh.DxfLineHaba(ma.mh.DxfDataY(id, 5) - 1) = 1 Then
+                If ma.mh.DxfDataY(id, 5) >= 1 AndAlso ma.mh.DxfLineHaba(ma.mh.DxfDataY(id, 5) - 1) = 1 Then
                     pz.Width = 50
                 Else
                     pz.Width = 1
@@ -214,7 +217,8 @@ PP1:
                     If ma.mh.scaleFactor > 0.04 Then
                         mojisize = Fix(mojisize * 0.04 / ma.mh.scaleFactor)
                     End If
-                    mji_font = New Font(ma.ml.kty, mojisize, FontStyle.Regular)
+                    mji_font.Dispose()
+                    mji_font = New Font(ma.ml.kty, Max(mojisize, 1), FontStyle.Regular)
                     For j = 1 To 2
                         pl(j) = Val(ma.mh.DxfDataY(id, j))
                     Next
@@ -230,6 +234,9 @@ PP1:
                 End If
             Next id
         End If
+        mji_font.Dispose()
+        pz.Dispose()
+        hb.Dispose()
 
     End Sub
 
