@@ -130,21 +130,21 @@ Partial Public Class maincad
                         ijv = (Fix((ijn + ijp) * 10 / 2)) / 10
                         ijw = (Fix((ijr + ijt) * 10 / 2)) / 10
                     Else
-                        ' Both branches assign the same values. The offsets are added to imq/imr
+                        ' Each branch puts the smaller value in ijn/ijr. The offsets are added to imq/imr
                         ' and truncated, and ijn/ijp follow from the comparison.
                         If imq + mh.WWxx1 < imq + mh.WWxx2 Then
                             ijn = Fix((imq + mh.WWxx1) * 10) / 10
                             ijp = Fix((imq + mh.WWxx2) * 10) / 10
                         Else
-                            ijp = Fix((imq + mh.WWxx2) * 10) / 10
-                            ijn = Fix((imq + mh.WWxx1) * 10) / 10
+                            ijp = Fix((imq + mh.WWxx1) * 10) / 10
+                            ijn = Fix((imq + mh.WWxx2) * 10) / 10
                         End If
                         If imr + mh.WWyy1 < imr + mh.WWyy2 Then
                             ijr = Fix((imr + mh.WWyy1) * 10) / 10
                             ijt = Fix((imr + mh.WWyy2) * 10) / 10
                         Else
-                            ijt = Fix((imr + mh.WWyy2) * 10) / 10
-                            ijr = Fix((imr + mh.WWyy1) * 10) / 10
+                            ijt = Fix((imr + mh.WWyy1) * 10) / 10
+                            ijr = Fix((imr + mh.WWyy2) * 10) / 10
                         End If
                     End If
                     ijv = (Fix((ijn + ijp) * 10 / 2)) / 10
