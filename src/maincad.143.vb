@@ -189,6 +189,9 @@ Partial Public Class maincad
                                 End If
 
 NextFunc1:
+                                ' Two edges meeting at a vertex on the scan line give the same
+                                ' crossing, which is counted once.
+                                If kint = 1 And ios(4) = X1(0) And iot(4) = Y1(0) Then GoTo Nextkc
                                 X1(kint) = ios(4)
                                 Y1(kint) = iot(4)
                                 kint = kint + 1
