@@ -128,6 +128,11 @@ Partial Class maincad
                                     GoTo 890
                                 End If
 
+                                ' A shared corner met again from the next edge is the same crossing.
+                                If hitCount = 1 AndAlso ios(4) = hitX(0) AndAlso iot(4) = hitY(0) Then
+                                    GoTo 890
+                                End If
+
                                 hitX(hitCount) = ios(4)
                                 hitY(hitCount) = iot(4)
                                 hitCount = hitCount + 1
