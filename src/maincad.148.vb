@@ -57,13 +57,13 @@ TEJYUN0:
                             ' one, only the lower length counts. Partial overlaps add nothing.
                             If (mh.CadData(T, 1) >= mh.CadData(Y, 1) - mh.SakuzuGosa And mh.CadData(T, 3) >= mh.CadData(Y, 1) - mh.SakuzuGosa And mh.CadData(T, 1) <= mh.CadData(Y, 3) + mh.SakuzuGosa And mh.CadData(T, 3) <= mh.CadData(Y, 3) + mh.SakuzuGosa) Then
                                 k = k + Math.Abs(mh.CadData(T, 1) - mh.CadData(T, 3))
-                            ElseIf (mh.CadData(Y, 1) >= mh.CadData(T, 1) - mh.SakuzuGosa And mh.CadData(Y, 3) >= mh.CadData(T, 1) - mh.SakuzuGosa And mh.CadData(Y, 1) <= mh.CadData(T, 3) + mh.SakuzuGosa And mh.CadData(Y, 3) <= mh.CadData(T, 3) + mh.SakuzuGosa) Then
+                            ElseIf (mh.CadData(Y, 1) >= mh.CadData(T, 1) - mh.SakuzuGosa And mh.CadData(Y, 3) >= mh.CadData(T, 1) - mh.SakuzuGosa And mh.CadData(Y, 1) <= mh.CadData(T, 3) + mh.SakuzuGosa And mh.CadData(Y, 3) <= mh.CadData(T, 3) + mh.SakuzuGosa) Or (mh.CadData(Y, 1) >= mh.CadData(T, 3) - mh.SakuzuGosa And mh.CadData(Y, 3) >= mh.CadData(T, 3) - mh.SakuzuGosa And mh.CadData(Y, 1) <= mh.CadData(T, 1) + mh.SakuzuGosa And mh.CadData(Y, 3) <= mh.CadData(T, 1) + mh.SakuzuGosa) Then
                                 k = k + Math.Abs(mh.CadData(Y, 1) - mh.CadData(Y, 3))
                             End If
                         Else
                             If (mh.CadData(T, 1) >= mh.CadData(Y, 3) - mh.SakuzuGosa And mh.CadData(T, 3) >= mh.CadData(Y, 3) - mh.SakuzuGosa And mh.CadData(T, 1) <= mh.CadData(Y, 1) + mh.SakuzuGosa And mh.CadData(T, 3) <= mh.CadData(Y, 1) + mh.SakuzuGosa) Then
                                 k = k + Math.Abs(mh.CadData(T, 1) - mh.CadData(T, 3))
-                            ElseIf (mh.CadData(Y, 1) >= mh.CadData(T, 3) - mh.SakuzuGosa And mh.CadData(Y, 3) >= mh.CadData(T, 3) - mh.SakuzuGosa And mh.CadData(Y, 1) <= mh.CadData(T, 1) + mh.SakuzuGosa And mh.CadData(Y, 3) <= mh.CadData(T, 1) + mh.SakuzuGosa) Then
+                            ElseIf (mh.CadData(Y, 1) >= mh.CadData(T, 3) - mh.SakuzuGosa And mh.CadData(Y, 3) >= mh.CadData(T, 3) - mh.SakuzuGosa And mh.CadData(Y, 1) <= mh.CadData(T, 1) + mh.SakuzuGosa And mh.CadData(Y, 3) <= mh.CadData(T, 1) + mh.SakuzuGosa) Or (mh.CadData(Y, 1) >= mh.CadData(T, 1) - mh.SakuzuGosa And mh.CadData(Y, 3) >= mh.CadData(T, 1) - mh.SakuzuGosa And mh.CadData(Y, 1) <= mh.CadData(T, 3) + mh.SakuzuGosa And mh.CadData(Y, 3) <= mh.CadData(T, 3) + mh.SakuzuGosa) Then
                                 k = k + Math.Abs(mh.CadData(Y, 1) - mh.CadData(Y, 3))
                             End If
                         End If
@@ -103,13 +103,13 @@ TEJYUN0:
                         If mh.CadData(Y, 2) < mh.CadData(Y, 4) Then
                             If (mh.CadData(T, 2) >= mh.CadData(Y, 2) - mh.SakuzuGosa And mh.CadData(T, 4) >= mh.CadData(Y, 2) - mh.SakuzuGosa And mh.CadData(T, 2) <= mh.CadData(Y, 4) + mh.SakuzuGosa And mh.CadData(T, 4) <= mh.CadData(Y, 4) + mh.SakuzuGosa) Then
                                 k = k + Math.Abs(mh.CadData(T, 2) - mh.CadData(T, 4))
-                            ElseIf (mh.CadData(Y, 2) >= mh.CadData(T, 2) - mh.SakuzuGosa And mh.CadData(Y, 4) >= mh.CadData(T, 2) - mh.SakuzuGosa And mh.CadData(Y, 2) <= mh.CadData(T, 4) + mh.SakuzuGosa And mh.CadData(Y, 4) <= mh.CadData(T, 4) + mh.SakuzuGosa) Then
+                            ElseIf (mh.CadData(Y, 2) >= mh.CadData(T, 2) - mh.SakuzuGosa And mh.CadData(Y, 4) >= mh.CadData(T, 2) - mh.SakuzuGosa And mh.CadData(Y, 2) <= mh.CadData(T, 4) + mh.SakuzuGosa And mh.CadData(Y, 4) <= mh.CadData(T, 4) + mh.SakuzuGosa) Or (mh.CadData(Y, 2) >= mh.CadData(T, 4) - mh.SakuzuGosa And mh.CadData(Y, 4) >= mh.CadData(T, 4) - mh.SakuzuGosa And mh.CadData(Y, 2) <= mh.CadData(T, 2) + mh.SakuzuGosa And mh.CadData(Y, 4) <= mh.CadData(T, 2) + mh.SakuzuGosa) Then
                                 k = k + Math.Abs(mh.CadData(Y, 2) - mh.CadData(Y, 4))
                             End If
                         Else
                             If (mh.CadData(T, 2) >= mh.CadData(Y, 4) - mh.SakuzuGosa And mh.CadData(T, 4) >= mh.CadData(Y, 4) - mh.SakuzuGosa And mh.CadData(T, 2) <= mh.CadData(Y, 2) + mh.SakuzuGosa And mh.CadData(T, 4) <= mh.CadData(Y, 2) + mh.SakuzuGosa) Then
                                 k = k + Math.Abs(mh.CadData(T, 2) - mh.CadData(T, 4))
-                            ElseIf (mh.CadData(Y, 2) >= mh.CadData(T, 4) - mh.SakuzuGosa And mh.CadData(Y, 4) >= mh.CadData(T, 4) - mh.SakuzuGosa And mh.CadData(Y, 2) <= mh.CadData(T, 2) + mh.SakuzuGosa And mh.CadData(Y, 4) <= mh.CadData(T, 2) + mh.SakuzuGosa) Then
+                            ElseIf (mh.CadData(Y, 2) >= mh.CadData(T, 4) - mh.SakuzuGosa And mh.CadData(Y, 4) >= mh.CadData(T, 4) - mh.SakuzuGosa And mh.CadData(Y, 2) <= mh.CadData(T, 2) + mh.SakuzuGosa And mh.CadData(Y, 4) <= mh.CadData(T, 2) + mh.SakuzuGosa) Or (mh.CadData(Y, 2) >= mh.CadData(T, 2) - mh.SakuzuGosa And mh.CadData(Y, 4) >= mh.CadData(T, 2) - mh.SakuzuGosa And mh.CadData(Y, 2) <= mh.CadData(T, 4) + mh.SakuzuGosa And mh.CadData(Y, 4) <= mh.CadData(T, 4) + mh.SakuzuGosa) Then
                                 k = k + Math.Abs(mh.CadData(Y, 2) - mh.CadData(Y, 4))
                             End If
 
@@ -151,13 +151,13 @@ TEJYUN0:
                         If mh.CadData(Y, 1) < mh.CadData(Y, 3) Then
                             If (mh.CadData(T, 1) >= mh.CadData(Y, 1) - mh.SakuzuGosa And mh.CadData(T, 3) >= mh.CadData(Y, 1) - mh.SakuzuGosa And mh.CadData(T, 1) <= mh.CadData(Y, 3) + mh.SakuzuGosa And mh.CadData(T, 3) <= mh.CadData(Y, 3) + mh.SakuzuGosa) Then
                                 k = k + Math.Abs(mh.CadData(T, 1) - mh.CadData(T, 3))
-                            ElseIf (mh.CadData(Y, 1) >= mh.CadData(T, 1) - mh.SakuzuGosa And mh.CadData(Y, 3) >= mh.CadData(T, 1) - mh.SakuzuGosa And mh.CadData(Y, 1) <= mh.CadData(T, 3) + mh.SakuzuGosa And mh.CadData(Y, 3) <= mh.CadData(T, 3) + mh.SakuzuGosa) Then
+                            ElseIf (mh.CadData(Y, 1) >= mh.CadData(T, 1) - mh.SakuzuGosa And mh.CadData(Y, 3) >= mh.CadData(T, 1) - mh.SakuzuGosa And mh.CadData(Y, 1) <= mh.CadData(T, 3) + mh.SakuzuGosa And mh.CadData(Y, 3) <= mh.CadData(T, 3) + mh.SakuzuGosa) Or (mh.CadData(Y, 1) >= mh.CadData(T, 3) - mh.SakuzuGosa And mh.CadData(Y, 3) >= mh.CadData(T, 3) - mh.SakuzuGosa And mh.CadData(Y, 1) <= mh.CadData(T, 1) + mh.SakuzuGosa And mh.CadData(Y, 3) <= mh.CadData(T, 1) + mh.SakuzuGosa) Then
                                 k = k + Math.Abs(mh.CadData(Y, 1) - mh.CadData(Y, 3))
                             End If
                         Else
                             If (mh.CadData(T, 1) >= mh.CadData(Y, 3) - mh.SakuzuGosa And mh.CadData(T, 3) >= mh.CadData(Y, 3) - mh.SakuzuGosa And mh.CadData(T, 1) <= mh.CadData(Y, 1) + mh.SakuzuGosa And mh.CadData(T, 3) <= mh.CadData(Y, 1) + mh.SakuzuGosa) Then
                                 k = k + Math.Abs(mh.CadData(T, 1) - mh.CadData(T, 3))
-                            ElseIf (mh.CadData(Y, 1) >= mh.CadData(T, 3) - mh.SakuzuGosa And mh.CadData(Y, 3) >= mh.CadData(T, 3) - mh.SakuzuGosa And mh.CadData(Y, 1) <= mh.CadData(T, 1) + mh.SakuzuGosa And mh.CadData(Y, 3) <= mh.CadData(T, 1) + mh.SakuzuGosa) Then
+                            ElseIf (mh.CadData(Y, 1) >= mh.CadData(T, 3) - mh.SakuzuGosa And mh.CadData(Y, 3) >= mh.CadData(T, 3) - mh.SakuzuGosa And mh.CadData(Y, 1) <= mh.CadData(T, 1) + mh.SakuzuGosa And mh.CadData(Y, 3) <= mh.CadData(T, 1) + mh.SakuzuGosa) Or (mh.CadData(Y, 1) >= mh.CadData(T, 1) - mh.SakuzuGosa And mh.CadData(Y, 3) >= mh.CadData(T, 1) - mh.SakuzuGosa And mh.CadData(Y, 1) <= mh.CadData(T, 3) + mh.SakuzuGosa And mh.CadData(Y, 3) <= mh.CadData(T, 3) + mh.SakuzuGosa) Then
                                 k = k + Math.Abs(mh.CadData(Y, 1) - mh.CadData(Y, 3))
                             End If
                         End If
@@ -192,13 +192,13 @@ TEJYUN0:
                         If mh.CadData(Y, 2) < mh.CadData(Y, 4) Then
                             If (mh.CadData(T, 2) >= mh.CadData(Y, 2) - mh.SakuzuGosa And mh.CadData(T, 4) >= mh.CadData(Y, 2) - mh.SakuzuGosa And mh.CadData(T, 2) <= mh.CadData(Y, 4) + mh.SakuzuGosa And mh.CadData(T, 4) <= mh.CadData(Y, 4) + mh.SakuzuGosa) Then
                                 k = k + Math.Abs(mh.CadData(T, 2) - mh.CadData(T, 4))
-                            ElseIf (mh.CadData(Y, 2) >= mh.CadData(T, 2) - mh.SakuzuGosa And mh.CadData(Y, 4) >= mh.CadData(T, 2) - mh.SakuzuGosa And mh.CadData(Y, 2) <= mh.CadData(T, 4) + mh.SakuzuGosa And mh.CadData(Y, 4) <= mh.CadData(T, 4) + mh.SakuzuGosa) Then
+                            ElseIf (mh.CadData(Y, 2) >= mh.CadData(T, 2) - mh.SakuzuGosa And mh.CadData(Y, 4) >= mh.CadData(T, 2) - mh.SakuzuGosa And mh.CadData(Y, 2) <= mh.CadData(T, 4) + mh.SakuzuGosa And mh.CadData(Y, 4) <= mh.CadData(T, 4) + mh.SakuzuGosa) Or (mh.CadData(Y, 2) >= mh.CadData(T, 4) - mh.SakuzuGosa And mh.CadData(Y, 4) >= mh.CadData(T, 4) - mh.SakuzuGosa And mh.CadData(Y, 2) <= mh.CadData(T, 2) + mh.SakuzuGosa And mh.CadData(Y, 4) <= mh.CadData(T, 2) + mh.SakuzuGosa) Then
                                 k = k + Math.Abs(mh.CadData(Y, 2) - mh.CadData(Y, 4))
                             End If
                         Else
                             If (mh.CadData(T, 2) >= mh.CadData(Y, 4) - mh.SakuzuGosa And mh.CadData(T, 4) >= mh.CadData(Y, 4) - mh.SakuzuGosa And mh.CadData(T, 2) <= mh.CadData(Y, 2) + mh.SakuzuGosa And mh.CadData(T, 4) <= mh.CadData(Y, 2) + mh.SakuzuGosa) Then
                                 k = k + Math.Abs(mh.CadData(T, 2) - mh.CadData(T, 4))
-                            ElseIf (mh.CadData(Y, 2) >= mh.CadData(T, 4) - mh.SakuzuGosa And mh.CadData(Y, 4) >= mh.CadData(T, 4) - mh.SakuzuGosa And mh.CadData(Y, 2) <= mh.CadData(T, 2) + mh.SakuzuGosa And mh.CadData(Y, 4) <= mh.CadData(T, 2) + mh.SakuzuGosa) Then
+                            ElseIf (mh.CadData(Y, 2) >= mh.CadData(T, 4) - mh.SakuzuGosa And mh.CadData(Y, 4) >= mh.CadData(T, 4) - mh.SakuzuGosa And mh.CadData(Y, 2) <= mh.CadData(T, 2) + mh.SakuzuGosa And mh.CadData(Y, 4) <= mh.CadData(T, 2) + mh.SakuzuGosa) Or (mh.CadData(Y, 2) >= mh.CadData(T, 2) - mh.SakuzuGosa And mh.CadData(Y, 4) >= mh.CadData(T, 2) - mh.SakuzuGosa And mh.CadData(Y, 2) <= mh.CadData(T, 4) + mh.SakuzuGosa And mh.CadData(Y, 4) <= mh.CadData(T, 4) + mh.SakuzuGosa) Then
                                 k = k + Math.Abs(mh.CadData(Y, 2) - mh.CadData(Y, 4))
                             End If
 
