@@ -21,6 +21,7 @@ Partial Public Class maincad
         ' range restores it and leaves without moving anything.
         Dim 前倍率 As Double
         前倍率 = ma.mh.scaleFactor
+        Dim 作図点戻し済み As Boolean = False
         始点X = 0
         始点Y = 0
         Dim 左端X As Integer
@@ -50,6 +51,7 @@ Partial Public Class maincad
 
         ' The case value is read from the sender through the property whose name ma.ml.kff
         ' returns. A sender whose value matches no case leaves at once, and nothing is redrawn.
+        Try
         Select Case CallByName(sender, ma.ml.kff(), CallType.Get)
             Case 2
                 ' When ijb is above zero this button does nothing at all.
@@ -211,6 +213,7 @@ Partial Public Class maincad
                                 ma.mh.ptSakuzu(3).Y = ma.mh.ptSakuzu(3).Y * ma.mh.scaleFactor
                             End If
                         End If
+                        作図点戻し済み = True
 
                     Else
                         ma.mh.ptStart.X = (始点X - 左端X) * ma.mh.scaleFactor
@@ -335,6 +338,7 @@ Partial Public Class maincad
                                 ma.mh.ptSakuzu(3).Y = ma.mh.ptSakuzu(3).Y * ma.mh.scaleFactor
                             End If
                         End If
+                        作図点戻し済み = True
 
 
                     Else
@@ -451,6 +455,7 @@ Partial Public Class maincad
                                 ma.mh.ptSakuzu(3).Y = ma.mh.ptSakuzu(3).Y * ma.mh.scaleFactor
                             End If
                         End If
+                        作図点戻し済み = True
 
                     Else
                         ma.mh.ptStart.X = (始点X - 左端X) * ma.mh.scaleFactor
@@ -620,6 +625,23 @@ Partial Public Class maincad
             Case Else
                 Exit Sub
         End Select
+        Finally
+            ' Points not yet multiplied back are returned to board pixels with the current factor.
+            If ma.mh.WorkStyle = 35 And Not 作図点戻し済み Then
+                ma.mh.ptSakuzu(0).X = ma.mh.ptSakuzu(0).X * ma.mh.scaleFactor
+                ma.mh.ptSakuzu(0).Y = ma.mh.ptSakuzu(0).Y * ma.mh.scaleFactor
+                ma.mh.ptSakuzu(1).X = ma.mh.ptSakuzu(1).X * ma.mh.scaleFactor
+                ma.mh.ptSakuzu(1).Y = ma.mh.ptSakuzu(1).Y * ma.mh.scaleFactor
+                If ma.mh.SutiNyurokuDataCount <> 2 Then
+                    ma.mh.ptSakuzu(2).X = ma.mh.ptSakuzu(2).X * ma.mh.scaleFactor
+                    ma.mh.ptSakuzu(2).Y = ma.mh.ptSakuzu(2).Y * ma.mh.scaleFactor
+                    If ma.mh.SutiNyurokuDataCount <> 3 Then
+                        ma.mh.ptSakuzu(3).X = ma.mh.ptSakuzu(3).X * ma.mh.scaleFactor
+                        ma.mh.ptSakuzu(3).Y = ma.mh.ptSakuzu(3).Y * ma.mh.scaleFactor
+                    End If
+                End If
+            End If
+        End Try
 
         '全体記述にする
         ma.mh.ptEnd.X = -500000
