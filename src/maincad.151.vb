@@ -340,7 +340,7 @@ JUHUKU2:
                         If mh.YukaJuhukuUMU = True Then
 
                             For i = 1 To mh.LineCount
-                                If mh.CadData(i, 0) = 2 And mh.CadData(i, 9) = mh.Kaku4Count And mh.CadData(i, 8) = mh.Kaisu Then
+                                If (mh.CadData(i, 0) = 2 Or mh.CadData(i, 0) = 10) And mh.CadData(i, 9) = mh.Kaku4Count And mh.CadData(i, 8) = mh.Kaisu Then
                                     For j = 0 To 15
                                         mh.CadData(i, j) = 0
                                     Next j
@@ -622,7 +622,7 @@ SUMI2:
                         If mh.YukaJuhukuUMU = True Then
 
                             For i = 1 To mh.LineCount
-                                If (mh.CadData(i, 0) = 2 Or mh.CadData(i, 0) = 21) And mh.CadData(i, 9) = mh.Kaku4Count And mh.CadData(i, 8) = mh.Kaisu Then
+                                If (mh.CadData(i, 0) = 2 Or mh.CadData(i, 0) = 21 Or mh.CadData(i, 0) = 10) And mh.CadData(i, 9) = mh.Kaku4Count And mh.CadData(i, 8) = mh.Kaisu Then
                                     For j = 0 To 15
                                         mh.CadData(i, j) = 0
                                     Next j
