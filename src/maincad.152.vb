@@ -73,7 +73,7 @@ Partial Public Class maincad
                             ' for example 0.5 and 0.55.
                             If (nx >= ny - 0.1) And (nx <= ny + 0.1) Or (nx <= ny - 0.1) And (nx >= ny + 0.1) Then
 
-                                If (ma.mh.CadData(ma.mh.LineCount, 1) >= ma.mh.CadData(I, 1) + wc) And (ma.mh.CadData(ma.mh.LineCount, 1) <= ma.mh.CadData(I, 3) - wc) And (ma.mh.CadData(ma.mh.LineCount, 3) >= ma.mh.CadData(I, 1) + wc) And (ma.mh.CadData(ma.mh.LineCount, 3) <= ma.mh.CadData(I, 3) - wc) Then
+                                If (ma.mh.CadData(ma.mh.LineCount, 1) >= ma.mh.CadData(I, 1) - wc) And (ma.mh.CadData(ma.mh.LineCount, 1) <= ma.mh.CadData(I, 3) + wc) And (ma.mh.CadData(ma.mh.LineCount, 3) >= ma.mh.CadData(I, 1) - wc) And (ma.mh.CadData(ma.mh.LineCount, 3) <= ma.mh.CadData(I, 3) + wc) Then
                                     ' Each endpoint must lie within wc of the existing line's y at
                                     ' that x, which is y1 + (x − x1) × ny. Example: existing
                                     ' (0,0)-(100,50) with ny = 0.5; new (20,10)-(60,30) has
@@ -81,7 +81,7 @@ Partial Public Class maincad
                                     If (ma.mh.CadData(ma.mh.LineCount, 2) >= ma.mh.CadData(I, 2) + ((ma.mh.CadData(ma.mh.LineCount, 1) - ma.mh.CadData(I, 1)) * ny) - wc) And (ma.mh.CadData(ma.mh.LineCount, 2) <= ma.mh.CadData(I, 2) + ((ma.mh.CadData(ma.mh.LineCount, 1) - ma.mh.CadData(I, 1)) * ny) + wc) And (ma.mh.CadData(ma.mh.LineCount, 4) >= ma.mh.CadData(I, 2) + ((ma.mh.CadData(ma.mh.LineCount, 3) - ma.mh.CadData(I, 1)) * ny) - wc) And (ma.mh.CadData(ma.mh.LineCount, 4) <= ma.mh.CadData(I, 2) + ((ma.mh.CadData(ma.mh.LineCount, 3) - ma.mh.CadData(I, 1)) * ny) + wc) Then GoTo KASANARI
                                 End If
 
-                                If (ma.mh.CadData(I, 1) >= ma.mh.CadData(ma.mh.LineCount, 1) + wc) And (ma.mh.CadData(I, 1) <= ma.mh.CadData(ma.mh.LineCount, 3) - wc) And (ma.mh.CadData(I, 3) >= ma.mh.CadData(ma.mh.LineCount, 1) + wc) And (ma.mh.CadData(I, 3) <= ma.mh.CadData(ma.mh.LineCount, 3) - wc) Then
+                                If (ma.mh.CadData(I, 1) >= ma.mh.CadData(ma.mh.LineCount, 1) - wc) And (ma.mh.CadData(I, 1) <= ma.mh.CadData(ma.mh.LineCount, 3) + wc) And (ma.mh.CadData(I, 3) >= ma.mh.CadData(ma.mh.LineCount, 1) - wc) And (ma.mh.CadData(I, 3) <= ma.mh.CadData(ma.mh.LineCount, 3) + wc) Then
                                     If (ma.mh.CadData(I, 2) >= ma.mh.CadData(ma.mh.LineCount, 2) + ((ma.mh.CadData(I, 1) - ma.mh.CadData(ma.mh.LineCount, 1)) * ny) - wc) And (ma.mh.CadData(I, 2) <= ma.mh.CadData(ma.mh.LineCount, 2) + ((ma.mh.CadData(I, 1) - ma.mh.CadData(ma.mh.LineCount, 1)) * ny) + wc) And (ma.mh.CadData(I, 4) >= ma.mh.CadData(ma.mh.LineCount, 2) + ((ma.mh.CadData(I, 3) - ma.mh.CadData(ma.mh.LineCount, 1)) * ny) - wc) And (ma.mh.CadData(I, 4) <= ma.mh.CadData(ma.mh.LineCount, 2) + ((ma.mh.CadData(I, 3) - ma.mh.CadData(ma.mh.LineCount, 1)) * ny) + wc) Then GoTo KASANARI
                                 End If
 
@@ -106,12 +106,12 @@ Partial Public Class maincad
 
                                 If (nx >= ny - 0.1) And (nx <= ny + 0.1) Or (nx <= ny - 0.1) And (nx >= ny + 0.1) Then
 
-                                    If (ma.mh.CadData(ma.mh.LineCount, 1) >= ma.mh.CadData(I, 1) + wc) And (ma.mh.CadData(ma.mh.LineCount, 1) <= ma.mh.CadData(I, 3) - wc) And (ma.mh.CadData(ma.mh.LineCount, 3) >= ma.mh.CadData(I, 1) + wc) And (ma.mh.CadData(ma.mh.LineCount, 3) <= ma.mh.CadData(I, 3) - wc) Then
+                                    If (ma.mh.CadData(ma.mh.LineCount, 1) >= ma.mh.CadData(I, 1) - wc) And (ma.mh.CadData(ma.mh.LineCount, 1) <= ma.mh.CadData(I, 3) + wc) And (ma.mh.CadData(ma.mh.LineCount, 3) >= ma.mh.CadData(I, 1) - wc) And (ma.mh.CadData(ma.mh.LineCount, 3) <= ma.mh.CadData(I, 3) + wc) Then
                                         If (ma.mh.CadData(ma.mh.LineCount, 2) >= ma.mh.CadData(I, 2) + ((ma.mh.CadData(ma.mh.LineCount, 1) - ma.mh.CadData(I, 1)) * ny) - wc) And (ma.mh.CadData(ma.mh.LineCount, 2) <= ma.mh.CadData(I, 2) + ((ma.mh.CadData(ma.mh.LineCount, 1) - ma.mh.CadData(I, 1)) * ny) + wc) And (ma.mh.CadData(ma.mh.LineCount, 4) >= ma.mh.CadData(I, 2) + ((ma.mh.CadData(ma.mh.LineCount, 3) - ma.mh.CadData(I, 1)) * ny) - wc) And (ma.mh.CadData(ma.mh.LineCount, 4) <= ma.mh.CadData(I, 2) + ((ma.mh.CadData(ma.mh.LineCount, 3) - ma.mh.CadData(I, 1)) * ny) + wc) Then GoTo KASANARI
                                     End If
 
 
-                                    If (ma.mh.CadData(I, 1) >= ma.mh.CadData(ma.mh.LineCount, 1) + wc) And (ma.mh.CadData(I, 1) <= ma.mh.CadData(ma.mh.LineCount, 3) - wc) And (ma.mh.CadData(I, 3) >= ma.mh.CadData(ma.mh.LineCount, 1) + wc) And (ma.mh.CadData(I, 3) <= ma.mh.CadData(ma.mh.LineCount, 3) - wc) Then
+                                    If (ma.mh.CadData(I, 1) >= ma.mh.CadData(ma.mh.LineCount, 1) - wc) And (ma.mh.CadData(I, 1) <= ma.mh.CadData(ma.mh.LineCount, 3) + wc) And (ma.mh.CadData(I, 3) >= ma.mh.CadData(ma.mh.LineCount, 1) - wc) And (ma.mh.CadData(I, 3) <= ma.mh.CadData(ma.mh.LineCount, 3) + wc) Then
                                         If (ma.mh.CadData(I, 2) >= ma.mh.CadData(ma.mh.LineCount, 2) + ((ma.mh.CadData(I, 1) - ma.mh.CadData(ma.mh.LineCount, 1)) * ny) - wc) And (ma.mh.CadData(I, 2) <= ma.mh.CadData(ma.mh.LineCount, 2) + ((ma.mh.CadData(I, 1) - ma.mh.CadData(ma.mh.LineCount, 1)) * ny) + wc) And (ma.mh.CadData(I, 4) >= ma.mh.CadData(ma.mh.LineCount, 2) + ((ma.mh.CadData(I, 3) - ma.mh.CadData(ma.mh.LineCount, 1)) * ny) - wc) And (ma.mh.CadData(I, 4) <= ma.mh.CadData(ma.mh.LineCount, 2) + ((ma.mh.CadData(I, 3) - ma.mh.CadData(ma.mh.LineCount, 1)) * ny) + wc) Then GoTo KASANARI
                                     End If
 
@@ -131,11 +131,11 @@ Partial Public Class maincad
                                 ny = (ma.mh.CadData(I, 2) - ma.mh.CadData(I, 4)) / (ma.mh.CadData(I, 1) - ma.mh.CadData(I, 3))
 
                                 If (nx >= ny - 0.1) And (nx <= ny + 0.1) Or (nx <= ny - 0.1) And (nx >= ny + 0.1) Then
-                                    If (ma.mh.CadData(ma.mh.LineCount, 3) >= ma.mh.CadData(I, 3) + wc) And (ma.mh.CadData(ma.mh.LineCount, 3) <= ma.mh.CadData(I, 1) - wc) And (ma.mh.CadData(ma.mh.LineCount, 1) >= ma.mh.CadData(I, 3) + wc) And (ma.mh.CadData(ma.mh.LineCount, 1) <= ma.mh.CadData(I, 1) - wc) Then
+                                    If (ma.mh.CadData(ma.mh.LineCount, 3) >= ma.mh.CadData(I, 3) - wc) And (ma.mh.CadData(ma.mh.LineCount, 3) <= ma.mh.CadData(I, 1) + wc) And (ma.mh.CadData(ma.mh.LineCount, 1) >= ma.mh.CadData(I, 3) - wc) And (ma.mh.CadData(ma.mh.LineCount, 1) <= ma.mh.CadData(I, 1) + wc) Then
                                         If (ma.mh.CadData(ma.mh.LineCount, 4) >= ma.mh.CadData(I, 4) + ((ma.mh.CadData(ma.mh.LineCount, 3) - ma.mh.CadData(I, 3)) * ny) - wc) And (ma.mh.CadData(ma.mh.LineCount, 4) <= ma.mh.CadData(I, 4) + ((ma.mh.CadData(ma.mh.LineCount, 3) - ma.mh.CadData(I, 3)) * ny) + wc) And (ma.mh.CadData(ma.mh.LineCount, 2) >= ma.mh.CadData(I, 4) + ((ma.mh.CadData(ma.mh.LineCount, 1) - ma.mh.CadData(I, 3)) * ny) - wc) And (ma.mh.CadData(ma.mh.LineCount, 2) <= ma.mh.CadData(I, 4) + ((ma.mh.CadData(ma.mh.LineCount, 1) - ma.mh.CadData(I, 3)) * ny) + wc) Then GoTo KASANARI
                                     End If
 
-                                    If (ma.mh.CadData(I, 3) >= ma.mh.CadData(ma.mh.LineCount, 3) + wc) And (ma.mh.CadData(I, 3) <= ma.mh.CadData(ma.mh.LineCount, 1) - wc) And (ma.mh.CadData(I, 1) >= ma.mh.CadData(ma.mh.LineCount, 3) + wc) And (ma.mh.CadData(I, 1) <= ma.mh.CadData(ma.mh.LineCount, 1) - wc) Then
+                                    If (ma.mh.CadData(I, 3) >= ma.mh.CadData(ma.mh.LineCount, 3) - wc) And (ma.mh.CadData(I, 3) <= ma.mh.CadData(ma.mh.LineCount, 1) + wc) And (ma.mh.CadData(I, 1) >= ma.mh.CadData(ma.mh.LineCount, 3) - wc) And (ma.mh.CadData(I, 1) <= ma.mh.CadData(ma.mh.LineCount, 1) + wc) Then
                                         If (ma.mh.CadData(I, 4) >= ma.mh.CadData(ma.mh.LineCount, 4) + ((ma.mh.CadData(I, 3) - ma.mh.CadData(ma.mh.LineCount, 3)) * ny) - wc) And (ma.mh.CadData(I, 4) <= ma.mh.CadData(ma.mh.LineCount, 4) + ((ma.mh.CadData(I, 3) - ma.mh.CadData(ma.mh.LineCount, 3)) * ny) + wc) And (ma.mh.CadData(I, 2) >= ma.mh.CadData(ma.mh.LineCount, 4) + ((ma.mh.CadData(I, 1) - ma.mh.CadData(ma.mh.LineCount, 3)) * ny) - wc) And (ma.mh.CadData(I, 2) <= ma.mh.CadData(ma.mh.LineCount, 4) + ((ma.mh.CadData(I, 1) - ma.mh.CadData(ma.mh.LineCount, 3)) * ny) + wc) Then GoTo KASANARI
                                     End If
 
