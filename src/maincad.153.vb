@@ -141,8 +141,8 @@ Partial Public Class maincad
                         End If
                     ElseIf ma.mh.CadData(ma.mh.LineCount, 12) = 4 Then
                         ' When both lines have column 1 below column 3, this case works like
-                        ' column 12 = 3. Otherwise the Else branch treats the earlier line's
-                        ' column 3 as its low x end and column 1 as its high x end.
+                        ' column 12 = 3. Otherwise the Else branch takes the earlier line's x
+                        ' range from the lower and the higher of its columns 1 and 3.
                         Dim kk1, kk2 As Object
                         kk1 = 0
                         kk2 = 0
@@ -198,12 +198,12 @@ Partial Public Class maincad
                                   (ma.mh.CadData(k, 1) - ma.mh.CadData(k, 3))
                             If kk1 >= kk2 - 0.1 And kk1 <= kk2 + 0.1 Or _
                                kk1 <= kk2 - 0.1 And kk1 >= kk2 + 0.1 Then
-                                If ma.mh.CadData(ma.mh.LineCount, 3) >= ma.mh.CadData(k, 3) + soubi And _
-                                   ma.mh.CadData(ma.mh.LineCount, 3) <= ma.mh.CadData(k, 1) - soubi And _
-                                   ma.mh.CadData(ma.mh.LineCount, 1) >= ma.mh.CadData(k, 3) + soubi And _
-                                   ma.mh.CadData(ma.mh.LineCount, 1) <= ma.mh.CadData(k, 1) - soubi Then
+                                If ma.mh.CadData(ma.mh.LineCount, 3) >= Math.Min(ma.mh.CadData(k, 1), ma.mh.CadData(k, 3)) + soubi And _
+                                   ma.mh.CadData(ma.mh.LineCount, 3) <= Math.Max(ma.mh.CadData(k, 1), ma.mh.CadData(k, 3)) - soubi And _
+                                   ma.mh.CadData(ma.mh.LineCount, 1) >= Math.Min(ma.mh.CadData(k, 1), ma.mh.CadData(k, 3)) + soubi And _
+                                   ma.mh.CadData(ma.mh.LineCount, 1) <= Math.Max(ma.mh.CadData(k, 1), ma.mh.CadData(k, 3)) - soubi Then
                                     ' The expected y is measured from the earlier line's column
-                                    ' 3/4 endpoint, which is its low x end in this orientation.
+                                    ' 3/4 endpoint, which may be either end of its x range.
                                     ' Example: for an earlier line (10,5)-(0,0), a new x of 4
                                     ' expects 0 + 4 × 0.5 = 2.
                                     If ma.mh.CadData(ma.mh.LineCount, 4) >= ma.mh.CadData(k, 4) + (ma.mh.CadData(ma.mh.LineCount, 3) - ma.mh.CadData(k, 3)) * kk2 - soubi And _
@@ -224,15 +224,15 @@ Partial Public Class maincad
                                         GoTo Reject
                                     End If
                                 End If
-                                If ma.mh.CadData(ma.mh.LineCount, 3) >= ma.mh.CadData(k, 3) + soubi And _
-                                   ma.mh.CadData(ma.mh.LineCount, 3) <= ma.mh.CadData(k, 1) - soubi Then
+                                If ma.mh.CadData(ma.mh.LineCount, 3) >= Math.Min(ma.mh.CadData(k, 1), ma.mh.CadData(k, 3)) + soubi And _
+                                   ma.mh.CadData(ma.mh.LineCount, 3) <= Math.Max(ma.mh.CadData(k, 1), ma.mh.CadData(k, 3)) - soubi Then
                                     If ma.mh.CadData(ma.mh.LineCount, 4) >= ma.mh.CadData(k, 4) + (ma.mh.CadData(ma.mh.LineCount, 3) - ma.mh.CadData(k, 3)) * kk2 - soubi And _
                                         ma.mh.CadData(ma.mh.LineCount, 4) <= ma.mh.CadData(k, 4) + (ma.mh.CadData(ma.mh.LineCount, 3) - ma.mh.CadData(k, 3)) * kk2 + soubi Then
                                         GoTo CheckSame
                                     End If
                                 End If
-                                If ma.mh.CadData(ma.mh.LineCount, 1) >= ma.mh.CadData(k, 3) + soubi And _
-                                   ma.mh.CadData(ma.mh.LineCount, 1) <= ma.mh.CadData(k, 1) - soubi Then
+                                If ma.mh.CadData(ma.mh.LineCount, 1) >= Math.Min(ma.mh.CadData(k, 1), ma.mh.CadData(k, 3)) + soubi And _
+                                   ma.mh.CadData(ma.mh.LineCount, 1) <= Math.Max(ma.mh.CadData(k, 1), ma.mh.CadData(k, 3)) - soubi Then
                                     If ma.mh.CadData(ma.mh.LineCount, 2) >= ma.mh.CadData(k, 4) + (ma.mh.CadData(ma.mh.LineCount, 1) - ma.mh.CadData(k, 3)) * kk2 - soubi And _
                                         ma.mh.CadData(ma.mh.LineCount, 2) <= ma.mh.CadData(k, 4) + (ma.mh.CadData(ma.mh.LineCount, 1) - ma.mh.CadData(k, 3)) * kk2 + soubi Then
                                         GoTo CheckSame
