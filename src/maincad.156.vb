@@ -322,6 +322,8 @@ Partial Public Class maincad
 
 
         Next i
+        StrFm.Dispose()
+        f1.Dispose()
 
 
     End Sub
