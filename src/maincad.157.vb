@@ -168,6 +168,8 @@ Partial Public Class maincad
                 End If
             Next
         End If
+        lblFont.Dispose()
+        sf.Dispose()
     End Sub
     ''' <summary>
     ''' Sets iqo when the click hits an axis label. In WorkStyle 22 or 21, it is also set when the
@@ -186,7 +188,7 @@ Partial Public Class maincad
         Dim sf As New StringFormat
         ' Resetting here makes an empty axis list or a miss leave iqo False.
         iqo = False
-        If mh.SinCount = 0 Then Exit Sub
+        If mh.SinCount = 0 Then lblFont.Dispose() : sf.Dispose() : Exit Sub
         For idx = 1 To mh.SinCount
             Dim lblSize As SizeF
             Dim lblText As String
@@ -297,6 +299,8 @@ Partial Public Class maincad
                 End If
             End If
         Next
+        lblFont.Dispose()
+        sf.Dispose()
 
         ' A label hit ends the check, so tli and the proximity tests run only on a miss.
         If iqo Then Exit Sub
