@@ -22,7 +22,7 @@ Partial Public Class maincad
         Dim jg As Single
         Dim jh As Single
         Dim ji As New StringFormat()
-        If ma.mh.SinCount = 0 Then Exit Sub
+        If ma.mh.SinCount = 0 Then jb.Dispose() : ji.Dispose() : Exit Sub
         For je = 1 To ma.mh.SinCount
             Dim jj As SizeF
             Dim jk As String
@@ -171,6 +171,8 @@ Partial Public Class maincad
 
             End If
         Next
+        jb.Dispose()
+        ji.Dispose()
 
     End Sub
 End Class
