@@ -283,6 +283,8 @@ Partial Public Class maincad
                 End If
             Next ji
         End If
+        jf.Dispose()
+        jn.Dispose()
     End Sub
     Private Sub tej()
         Dim ji As Integer
