@@ -25,8 +25,10 @@ Partial Public Class maincad
         If Picture特殊壁.Width < 10 Then Exit Sub
         If Picture特殊壁.Height < 10 Then Exit Sub
 
+        Dim oldImage As Image = Picture特殊壁.Image
         myBitmap = New Bitmap(Picture特殊壁.Width, Picture特殊壁.Height)
         Picture特殊壁.Image = myBitmap
+        If oldImage IsNot Nothing Then oldImage.Dispose()
 
         ' Drawing goes into the bitmap, not onto the control, so the table survives repaints.
         iny = Graphics.FromImage(Picture特殊壁.Image)
@@ -49,6 +51,7 @@ Partial Public Class maincad
 
             ' Only the element name uses 10.5 pt; the font goes back to 9 pt for the rest of the
             ' block.
+            Fmx.Dispose()
             Fmx = New Font(ml.Ό, 10.5, FontStyle.Regular)
             If abc = 0 Then tGm = ml.lpb
             If abc = 1 Then tGm = ml.lpc
@@ -79,6 +82,7 @@ Partial Public Class maincad
             Else
                 iny.DrawString(tGm, Fmx, Brushes.Black, CSng(fx), CSng(fy))
             End If
+            Fmx.Dispose()
             Fmx = New Font(ml.Ό, 9, FontStyle.Regular)
 
             ' This label uses a limit of 5, while the first red branch below needs more than 7. A
@@ -283,8 +287,11 @@ Partial Public Class maincad
 
         Next abc
 
-        ' Only the Graphics is released; the bitmap stays as the image of Picture特殊壁.
+        ' The Graphics, the font and the format are released; the bitmap stays as the image of
+        ' Picture特殊壁.
         iny.Dispose()
+        Fmx.Dispose()
+        sfm.Dispose()
     End Sub
 #End Region
 
