@@ -79,7 +79,6 @@ Partial Public Class maincad
             End If
         End If
         ma.mh.EriaSerchChk = False
-        ma.mh.LineCount = ma.mh.LineCount + ina
         ina = 0
         GamenSaihyoji()
     End Sub
