@@ -5,10 +5,12 @@ Partial Public Class maincad
 
         Dim flx As Single = 0, fly As Single = 0
         Dim bmp As Bitmap
+        Dim oldImage As Image
         Dim kabizahyou(4) As Integer
         Dim h As Integer
         Dim f As Integer, kW, YM, YP As Integer
         Dim myPen As Pen
+        Dim oldPen As Pen
         Dim sx As Single, sy As Single
         Dim stft As StringFormat
         Dim sizef As SizeF
@@ -34,8 +36,11 @@ Partial Public Class maincad
 
         ' A fresh bitmap is made on every call, and the graphics object is taken from the image
         ' now assigned to the view.
+        oldImage = main_bord.Image
         bmp = New Bitmap(main_bord.Width, main_bord.Height)
         main_bord.Image = bmp
+        If iny IsNot Nothing Then iny.Dispose()
+        If oldImage IsNot Nothing Then oldImage.Dispose()
         iny = Graphics.FromImage(main_bord.Image)
         ' Routines that measure labels or mark lines on the board (teg, ImgXkTyokkakuMeimokuHaba) draw through ioc.
         ioc = iny
@@ -89,6 +94,7 @@ Partial Public Class maincad
                 f = 1
                 h = 1
                 Do
+                    oldPen = myPen
                     kW = Int(h * Val(mh.GRID))
                     ' The loop stops only once the lines on both sides are outside the view. The h
                     ' > 200 cap also ends it when Val(mh.GRID) is zero or tiny.
@@ -149,12 +155,14 @@ Partial Public Class maincad
                         iny.DrawLine(myPen, -kW, YM, -kW, YP)
                     End If
 500:
+                    If oldPen IsNot myPen Then oldPen.Dispose()
                     h = h + 1
                 Loop Until h > 200
 
                 f = 1
                 h = 1
                 Do
+                    oldPen = myPen
                     kW = Int(h * Val(mh.GRID))
                     If -kW < YM And kW > YP Then Exit Do
                     If f = 0 Then
@@ -210,6 +218,7 @@ Partial Public Class maincad
                         iny.DrawLine(myPen, XM_1, -kW, XP_1, -kW)
                     End If
 505:
+                    If oldPen IsNot myPen Then oldPen.Dispose()
                     h = h + 1
                 Loop Until h > 200
 
@@ -218,6 +227,7 @@ Partial Public Class maincad
                 f = 1
                 h = 1
                 Do
+                    oldPen = myPen
                     ' Spacing here is two thirds of GRID, and f runs 1, 2, 0 so that only every
                     ' third line is solid. Solid lines therefore fall on multiples of 2 × GRID,
                     ' the same spots as in the halving branch. For example, GRID 910 gives a step
@@ -276,12 +286,14 @@ Partial Public Class maincad
                         iny.DrawLine(myPen, -kW, YM, -kW, YP)
                     End If
 510:
+                    If oldPen IsNot myPen Then oldPen.Dispose()
                     h = h + 1
                 Loop Until h > 200
 
                 f = 1
                 h = 1
                 Do
+                    oldPen = myPen
                     kW = Int(h * Val(mh.GRID) * 2 / 3)
                     If -kW < YM And kW > YP Then Exit Do
                     If f = 0 Then
@@ -337,6 +349,7 @@ Partial Public Class maincad
                         iny.DrawLine(myPen, XM_1, -kW, XP_1, -kW)
                     End If
 515:
+                    If oldPen IsNot myPen Then oldPen.Dispose()
                     h = h + 1
                 Loop Until h > 200
             End If
@@ -442,11 +455,13 @@ L1:
                     ' For the blue marker, the X position is taken from the Y-direction sums and
                     ' the Y position from the X-direction sums. Keep this pairing. Example:
                     ' 36000000 / 8000 gives 4500.
-                    kabizahyou(1) = Int(mh.SumKabeKryoriY(mh.Kaisu) / mh.Seino_SumKabeRyoY(mh.Kaisu))
-                    kabizahyou(2) = Int(mh.SumKabeKryoriX(mh.Kaisu) / mh.Seino_SumKabeRyoX(mh.Kaisu))
-                    iny.DrawEllipse(Pens.Blue, kabizahyou(1) - 100, kabizahyou(2) - 100, 200, 200)
-                    iny.DrawLine(Pens.Blue, kabizahyou(1), kabizahyou(2) - 200, kabizahyou(1), kabizahyou(2) + 200)
-                    iny.DrawLine(Pens.Blue, kabizahyou(1) - 200, kabizahyou(2), kabizahyou(1) + 200, kabizahyou(2))
+                    If mh.Seino_SumKabeRyoX(mh.Kaisu) <> 0 And mh.Seino_SumKabeRyoY(mh.Kaisu) <> 0 Then
+                        kabizahyou(1) = Int(mh.SumKabeKryoriY(mh.Kaisu) / mh.Seino_SumKabeRyoY(mh.Kaisu))
+                        kabizahyou(2) = Int(mh.SumKabeKryoriX(mh.Kaisu) / mh.Seino_SumKabeRyoX(mh.Kaisu))
+                        iny.DrawEllipse(Pens.Blue, kabizahyou(1) - 100, kabizahyou(2) - 100, 200, 200)
+                        iny.DrawLine(Pens.Blue, kabizahyou(1), kabizahyou(2) - 200, kabizahyou(1), kabizahyou(2) + 200)
+                        iny.DrawLine(Pens.Blue, kabizahyou(1) - 200, kabizahyou(2), kabizahyou(1) + 200, kabizahyou(2))
+                    End If
                 End If
             End If
         ElseIf mh.WorkSentakuSyile = 0 Then
@@ -610,11 +625,13 @@ L1:
                 iny.DrawLine(Pens.Red, kabizahyou(1), kabizahyou(2) - 200, kabizahyou(1), kabizahyou(2) + 200)
                 iny.DrawLine(Pens.Red, kabizahyou(1) - 200, kabizahyou(2), kabizahyou(1) + 200, kabizahyou(2))
 
-                kabizahyou(1) = Int(mh.SumKabeKryoriY(mh.Kaisu) / mh.Seino_SumKabeRyoY(mh.Kaisu))
-                kabizahyou(2) = Int(mh.SumKabeKryoriX(mh.Kaisu) / mh.Seino_SumKabeRyoX(mh.Kaisu))
-                iny.DrawEllipse(Pens.Blue, kabizahyou(1) - 100, kabizahyou(2) - 100, 200, 200)
-                iny.DrawLine(Pens.Blue, kabizahyou(1), kabizahyou(2) - 200, kabizahyou(1), kabizahyou(2) + 200)
-                iny.DrawLine(Pens.Blue, kabizahyou(1) - 200, kabizahyou(2), kabizahyou(1) + 200, kabizahyou(2))
+                If mh.Seino_SumKabeRyoX(mh.Kaisu) <> 0 And mh.Seino_SumKabeRyoY(mh.Kaisu) <> 0 Then
+                    kabizahyou(1) = Int(mh.SumKabeKryoriY(mh.Kaisu) / mh.Seino_SumKabeRyoY(mh.Kaisu))
+                    kabizahyou(2) = Int(mh.SumKabeKryoriX(mh.Kaisu) / mh.Seino_SumKabeRyoX(mh.Kaisu))
+                    iny.DrawEllipse(Pens.Blue, kabizahyou(1) - 100, kabizahyou(2) - 100, 200, 200)
+                    iny.DrawLine(Pens.Blue, kabizahyou(1), kabizahyou(2) - 200, kabizahyou(1), kabizahyou(2) + 200)
+                    iny.DrawLine(Pens.Blue, kabizahyou(1) - 200, kabizahyou(2), kabizahyou(1) + 200, kabizahyou(2))
+                End If
 
 
             End If
@@ -886,6 +903,7 @@ L1:
             If mh.scaleFactor > 0.04 Then
                 chk = Fix(chk * 0.04 / mh.scaleFactor)
             End If
+            font.Dispose()
             font = New Font(ml.kty, chk, FontStyle.Regular)
             ' This caption is drawn only when model Y = 0 lies inside the framed area.
             If YM + keta < 0 And YP - ksuc > 0 Then
@@ -911,6 +929,7 @@ L1:
                 If mh.scaleFactor > 0.04 Then
                     chk = Fix(chk * 0.04 / mh.scaleFactor)
                 End If
+                font.Dispose()
                 font = New Font(ml.kty, chk, FontStyle.Regular)
                 If mh.Kaisu = 1 Then
                     texts = ml.lhq
@@ -935,6 +954,7 @@ L1:
             If mh.scaleFactor > 0.04 Then
                 chk = Fix(chk * 0.04 / mh.scaleFactor)
             End If
+            font.Dispose()
             font = New Font(ml.kty, chk, FontStyle.Regular)
 
             For h = 1 To 100
@@ -984,6 +1004,8 @@ L1:
                     iny.DrawString(texts, font, Brushes.Black, sx, sy)
                 End If
             Next h
+            font.Dispose()
+            stft.Dispose()
 
             ' This undoes the earlier flip so that the transform is again Y-up.
             iny.ScaleTransform(1, -1)
