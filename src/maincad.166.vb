@@ -304,6 +304,7 @@ kokomade:
                                 tx(4) = Int(ma.mh.TakakuY(s + 1)) 'TakakuY(s + 1)
                                 Me.iny.DrawLine(tpen, tx(1), tx(2), tx(3), tx(4))
                             Next s
+                            tpen.Dispose()
 
                             imi = ma.mh.TakakuX(ma.mh.TakakuCount - 1)
                             imm = ma.mh.TakakuY(ma.mh.TakakuCount - 1)
@@ -334,12 +335,14 @@ kokomade:
                         Else
                             ' With two points or fewer the polygon is dropped altogether and iqb
                             ' is cleared. The next undo then goes to the stored-rows path below.
+                            tpen.Dispose()
                             ma.mh.TakakuCount = 0
                             ma.mh.drawFlag = False
                             ma.mh.Sankaku = 0
                             iqb = False
                         End If
                     Else
+                        tpen.Dispose()
                         Exit Sub
                     End If
                 Else
@@ -385,6 +388,7 @@ kokomade:
                                 tx1(4) = Int(ma.mh.TakakuY(s + 1)) 'TakakuY(s + 1)
                                 Me.iny.DrawLine(tpen1, tx1(1), tx1(2), tx1(3), tx1(4))
                             Next s
+                            tpen1.Dispose()
 
                             imi = ma.mh.TakakuX(ma.mh.TakakuCount - 1)
                             imm = ma.mh.TakakuY(ma.mh.TakakuCount - 1)
@@ -403,12 +407,14 @@ kokomade:
                             ma.mh.ptEnd.Y = -500000
                             Exit Sub
                         Else
+                            tpen1.Dispose()
                             ma.mh.TakakuCount = 0
                             ma.mh.drawFlag = False
                             ma.mh.Sankaku = 0
                             iqb = False
                         End If
                     Else
+                        tpen1.Dispose()
                         Exit Sub
                     End If
                 Else
@@ -511,6 +517,7 @@ kokomade:
                                 tx2(4) = Int(ma.mh.TakakuY(s + 1)) 'TakakuY(s + 1)
                                 Me.iny.DrawLine(tpen2, tx2(1), tx2(2), tx2(3), tx2(4))
                             Next s
+                            tpen2.Dispose()
 
                             imi = ma.mh.TakakuX(ma.mh.TakakuCount - 1)
                             imm = ma.mh.TakakuY(ma.mh.TakakuCount - 1)
@@ -534,12 +541,14 @@ kokomade:
                             End If
                             Exit Sub
                         Else
+                            tpen2.Dispose()
                             ma.mh.TakakuCount = 0
                             ma.mh.drawFlag = False
                             ma.mh.Sankaku = 0
                             iqb = False
                         End If
                     Else
+                        tpen2.Dispose()
                         Exit Sub
                     End If
                 Else
@@ -630,6 +639,7 @@ kokomade:
                                 tx3(4) = Int(ma.mh.TakakuY(s + 1)) 'TakakuY(s + 1)
                                 Me.iny.DrawLine(tpen3, tx3(1), tx3(2), tx3(3), tx3(4))
                             Next s
+                            tpen3.Dispose()
 
                             imi = ma.mh.TakakuX(ma.mh.TakakuCount - 1)
                             imm = ma.mh.TakakuY(ma.mh.TakakuCount - 1)
@@ -648,17 +658,19 @@ kokomade:
                             ma.mh.ptEnd.Y = -500000
                             Exit Sub
                         Else
+                            tpen3.Dispose()
                             ma.mh.TakakuCount = 0
                             ma.mh.drawFlag = False
                             ma.mh.Sankaku = 0
                             iqb = False
                         End If
                     Else
+                        tpen3.Dispose()
                         Exit Sub
                     End If
                 Else
 
-                    If ma.mh.MensekiData(ma.mh.MensekiCount, 8) = ma.mh.KobetuMensekiCount Then
+                    If ma.mh.MensekiCount > 0 AndAlso ma.mh.MensekiData(ma.mh.MensekiCount - 1, 8) = ma.mh.KobetuMensekiCount Then
                         For i = 0 To ma.mh.MensekiCount - 1
                             If ma.mh.MensekiData(i, 8) = ma.mh.KobetuMensekiCount Then
                                 For j = 0 To 9
@@ -669,7 +681,7 @@ kokomade:
                         ma.mh.KobetuMensekiCount = ma.mh.KobetuMensekiCount - 1
                     End If
                     tlq()
-                    If ma.mh.MensekiData(ma.mh.MensekiCount, 8) = ma.mh.KobetuMensekiCount Then
+                    If ma.mh.KobetuMensekiCount > 0 AndAlso ma.mh.MensekiData(ma.mh.MensekiCount - 1, 8) = ma.mh.KobetuMensekiCount Then
                     Else
                         戻るToolStripMenuItem.Enabled = False
                         ToolStrip戻る.Enabled = False
@@ -708,6 +720,7 @@ kokomade:
                                     Me.iny.DrawLine(tpen4, tx4(1), tx4(2), tx4(3), tx4(4))
                                 Next s
                             End If
+                            tpen4.Dispose()
                             imi = ma.mh.TakakuX(ma.mh.TakakuCount - 1)
                             imm = ma.mh.TakakuY(ma.mh.TakakuCount - 1)
 
@@ -723,11 +736,13 @@ kokomade:
                             End If
                             Exit Sub
                         Else
+                            tpen4.Dispose()
                             ma.mh.TakakuCount = 0
                             ma.mh.drawFlag = False
                             ma.mh.Sankaku = 0
                         End If
                     Else
+                        tpen4.Dispose()
                         Exit Sub
                     End If
 
