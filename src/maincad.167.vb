@@ -127,6 +127,7 @@ Partial Public Class maincad
             sendf(1) = mh.CadData(mh.WWorkLine, 5)
 
             If (sendf(0)) <> (sendf(1)) Then
+                inn(4) = mh.CadData(mh.WWorkLine, 5)
                 mh.HozonCHK = True
                 GamenSaihyoji()
             End If
