@@ -39,10 +39,16 @@ Partial Public Class maincad
         dGPX = ma.mh.ptStart.X / ma.mh.scaleFactor + iW
         dGPY = -ma.mh.ptStart.Y / ma.mh.scaleFactor + iH
 
-        ' For WorkStyle 35 the ptSakuzu points are divided by the old scale here, before the key
-        ' is handled, and the page and Home branches multiply them back by the new scale. CType
+        ' For WorkStyle 35 the ptSakuzu points are divided by the old scale here, only when a
+        ' page step within range or Home will redraw them with drawFlag True, and the page and
+        ' Home branches multiply them back by the new scale. CType
         ' rounds to the nearest integer, so a point can move by one unit per zoom.
-        If ma.mh.WorkStyle = 35 Then
+        If ma.mh.WorkStyle = 35 AndAlso ma.mh.drawFlag = True AndAlso
+            (jb.KeyCode = Keys.Home OrElse
+             ((jb.KeyCode = Keys.PageDown OrElse jb.KeyCode = Keys.PageUp) AndAlso
+              If((jb.KeyCode = Keys.PageDown) = ma.mh.IdoKakuninCHK,
+                 Not (ma.mh.scaleFactor - 0.005F < 0.01),
+                 Not (ma.mh.scaleFactor + 0.005F > 0.08)))) Then
             ma.mh.ptSakuzu(0).X = CType(ma.mh.ptSakuzu(0).X / ma.mh.scaleFactor, Integer)
             ma.mh.ptSakuzu(0).Y = CType(ma.mh.ptSakuzu(0).Y / ma.mh.scaleFactor, Integer)
             ma.mh.ptSakuzu(1).X = CType(ma.mh.ptSakuzu(1).X / ma.mh.scaleFactor, Integer)
