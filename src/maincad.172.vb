@@ -798,6 +798,7 @@ ERRR_EXIT:
         Dim Parent_filename As String
         Dim dx As String
         Dim d As DialogResult
+        Dim nyuryokuCHK As Boolean
 
         moziNUM = 0
         nameFOLDA = ""
@@ -830,6 +831,7 @@ ERRR_EXIT:
             ' DoEvents lets the disabled state repaint first.
             Application.DoEvents()
             '**************************************************
+            nyuryokuCHK = Panel入力状態.Enabled
             Panel入力状態.Enabled = False
             GroupBox1.Enabled = False
             GroupBox2.Enabled = False
@@ -949,6 +951,13 @@ ERRR_EXIT:
                                     MessageBoxIcon.Question,
                                     MessageBoxDefaultButton.Button2)
                         If FILE_READCHK = Windows.Forms.DialogResult.Yes Then
+                            If HAYAIMONOGATI = True And KanriPCname <> YomikomiFileName Then
+                                Parent_filename = Dir(KanriPCname, FileAttribute.Hidden)
+                                If Parent_filename <> "" Then
+                                    SetAttr(KanriPCname, FileAttribute.Normal)
+                                    File.Delete(KanriPCname)
+                                End If
+                            End If
                             HAYAIMONOGATI = True
                             KanriPCname = YomikomiFileName
                         Else
@@ -966,6 +975,13 @@ ERRR_EXIT:
                         If FILE_READCHK = Windows.Forms.DialogResult.Yes Then
                         Else
                             GoTo Label_END
+                        End If
+                        If HAYAIMONOGATI = True And KanriPCname <> YomikomiFileName Then
+                            Parent_filename = Dir(KanriPCname, FileAttribute.Hidden)
+                            If Parent_filename <> "" Then
+                                SetAttr(KanriPCname, FileAttribute.Normal)
+                                File.Delete(KanriPCname)
+                            End If
                         End If
                         HAYAIMONOGATI = False
                         KanriPCname = YomikomiFileName
@@ -1106,6 +1122,7 @@ ERRR_EXIT:
             印刷ToolStripMenuItem.Enabled = True
             環境設定ToolStripMenuItem.Enabled = True
             ヘルプToolStripMenuItem.Enabled = True
+            Panel入力状態.Enabled = nyuryokuCHK
             GroupBox1.Enabled = True
             GroupBox2.Enabled = True
             ToolStrip1.Enabled = True
