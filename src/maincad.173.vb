@@ -15,14 +15,13 @@ Partial Public Class maincad
         '   2011/02/27  DxfWidthX,Yの追加
         '   2011/02/28  DxfHeightX,Yの追加
 
-        Dim DxfDataMinX As Integer = 0
-        ' These extents are Integer, so each one-decimal coordinate copied in is rounded to a
-        ' whole number, with halves going to the even neighbour: 150.5 becomes 150 and 151.5
-        ' becomes 152.
-        Dim DxfDataMinY As Integer = 0
-        Dim DxfDataMaxX As Integer = 0
-        Dim DxfDataMaxY As Integer = 0
-        Dim DxfWidth As Integer = 0
+        Dim DxfDataMinX As Double = 0
+        ' These extents are Double, so each one-decimal coordinate copied in keeps its
+        ' fraction: 150.5 stays 150.5 and 151.5 stays 151.5.
+        Dim DxfDataMinY As Double = 0
+        Dim DxfDataMaxX As Double = 0
+        Dim DxfDataMaxY As Double = 0
+        Dim DxfWidth As Double = 0
 
         Dim strBuf As String
         Dim flgLayer As Boolean
@@ -51,7 +50,7 @@ Partial Public Class maincad
         Dim i As Object
         Dim j As Object
 
-        Dim xySave As Integer = 0
+        Dim xySave As Double = 0
         Dim strBuf2 As String
 
         ' A runtime error anywhere jumps to ErrTrap, which closes the file and restores the cursor
@@ -791,9 +790,9 @@ CONTINUELOOP:
                     End If
                 End If
             Next intI
-            ' Origin X is the middle of the X range, cut to one decimal and then rounded into the
-            ' Integer. X from 101 to 200 gives Fix(301 * 10 / 2) / 10 = 150.5, which is stored as
-            ' 150. Origin Y is the lowest Y, so every shifted Y is zero or above.
+            ' Origin X is the middle of the X range, cut to one decimal. X from 101 to 200 gives
+            ' Fix(301 * 10 / 2) / 10 = 150.5, which is stored as 150.5. Origin Y is the lowest Y,
+            ' so every shifted Y is zero or above.
             DxfWidth = Fix((DxfDataMinX + DxfDataMaxX) * 10 / 2) / 10
 
             ' Index 0 gets the left edge and index 1 the right edge relative to the origin,
