@@ -377,6 +377,7 @@ Partial Public Class maincad
             ' row 1 is skipped whole and takes no row step. When only the left side is positive,
             ' only the right part of row 1 is drawn.
             If ma.mh.JusikuKaiMenseki1(0, 3) > 0 And ma.mh.JusikuKaiMenseki1(0, 2) > 0 Then GoTo Row2
+            menseki(1) = VB.Fix(((ma.mh.MaxTakakuMenseki(1, 2) - ma.mh.JusikuKoyaMenseki(1, 2) - ma.mh.JusikuKoyaMensekiTA1(2, 2) - ma.mh.JusikuKoyaMensekiTA1(3, 2)) * 100) + 0.5) / 100
             If ma.mh.JusikuKaiMenseki1(0, 3) > 0 Then GoTo RightRow1
             ' This is MaxTakakuMenseki less the deducted areas, rounded half up to 2 decimals:
             ' 25.456 gives Fix(2545.6 + 0.5) = 2546, which is 25.46. Storey 1 deducts its Koya
@@ -384,12 +385,11 @@ Partial Public Class maincad
             ' deducts only its Koya area. The Koya row further down shows the sum of exactly these
             ' deductions.
             menseki(0) = VB.Fix(((ma.mh.MaxTakakuMenseki(1, 3) - ma.mh.JusikuKoyaMenseki(1, 3) - ma.mh.JusikuKoyaMensekiTA1(2, 3) - ma.mh.JusikuKoyaMensekiTA1(3, 3)) * 100) + 0.5) / 100
-            menseki(1) = VB.Fix(((ma.mh.MaxTakakuMenseki(1, 2) - ma.mh.JusikuKoyaMenseki(1, 2) - ma.mh.JusikuKoyaMensekiTA1(2, 2) - ma.mh.JusikuKoyaMensekiTA1(3, 2)) * 100) + 0.5) / 100
         ElseIf ilt = 2 Then
             If ma.mh.JusikuKaiMenseki2(0, 3) > 0 And ma.mh.JusikuKaiMenseki2(0, 2) > 0 Then GoTo Row2
+            menseki(1) = VB.Fix(((ma.mh.MaxTakakuMenseki(2, 2) - ma.mh.JusikuKoyaMenseki(2, 2) - ma.mh.JusikuKoyaMensekiTA2(3, 2)) * 100) + 0.5) / 100
             If ma.mh.JusikuKaiMenseki2(0, 3) > 0 Then GoTo RightRow1
             menseki(0) = VB.Fix(((ma.mh.MaxTakakuMenseki(2, 3) - ma.mh.JusikuKoyaMenseki(2, 3) - ma.mh.JusikuKoyaMensekiTA2(3, 3)) * 100) + 0.5) / 100
-            menseki(1) = VB.Fix(((ma.mh.MaxTakakuMenseki(2, 2) - ma.mh.JusikuKoyaMenseki(2, 2) - ma.mh.JusikuKoyaMensekiTA2(3, 2)) * 100) + 0.5) / 100
         ElseIf ilt = 3 Then
             menseki(0) = VB.Fix(((ma.mh.MaxTakakuMenseki(3, 3) - ma.mh.JusikuKoyaMenseki(3, 3)) * 100) + 0.5) / 100
             menseki(1) = VB.Fix(((ma.mh.MaxTakakuMenseki(3, 2) - ma.mh.JusikuKoyaMenseki(3, 2)) * 100) + 0.5) / 100
@@ -683,10 +683,10 @@ Row3:
         If ilt <> 2 Then
             If ilt = 1 Then
                 If ma.mh.JusikuKaiMenseki1(1, 3) = 0 And ma.mh.JusikuKaiMenseki1(1, 2) = 0 Then GoTo KoyaRow
+                menseki(1) = VB.Fix(((ma.mh.MaxTakakuMenseki(1, 2) - ma.mh.JusikuKoyaMenseki(1, 2)) * 100) + 0.5) / 100
                 If ma.mh.JusikuKaiMenseki1(1, 3) = 0 Then GoTo RightRow3
                 ' Unlike rows 1 and 2, this row deducts only the Koya area, not the TA1 areas.
                 menseki(0) = VB.Fix(((ma.mh.MaxTakakuMenseki(1, 3) - ma.mh.JusikuKoyaMenseki(1, 3)) * 100) + 0.5) / 100
-                menseki(1) = VB.Fix(((ma.mh.MaxTakakuMenseki(1, 2) - ma.mh.JusikuKoyaMenseki(1, 2)) * 100) + 0.5) / 100
             End If
             ' When both areas are zero, row 3 and its row step are skipped. Otherwise the left
             ' part is drawn only for a nonzero left area.
@@ -715,6 +715,7 @@ Row3:
                 PrintLine(iqa, ilc)
                 PrintLine(iqa, ma.ml.oii)
                 PrintLine(iqa, outText)
+                tkr()
                 outText = Format(ma.mh.SonotaJisinRyoku(1, 2), ma.ml.kfa)
                 If Len(outText) < 6 Then outText = Space(6 - Len(outText)) & outText
                 tkq()
