@@ -332,6 +332,7 @@ Partial Public Class maincad
                         toTotal = True
                     ElseIf ma.mh.JusikuKaiMenseki1(1, 0) = 0 Then
                         skipE = True
+                        jdat(1) = Fix((ma.mh.MaxTakakuMenseki(1, 1) - ma.mh.JusikuKoyaMenseki(1, 1)) * 100 + 0.5) / 100
                     Else
                         ' Unlike the first two rows, only JusikuKoyaMenseki is subtracted
                         ' here, not the JusikuKoyaMensekiTA1 terms.
@@ -354,7 +355,7 @@ Partial Public Class maincad
 
                         a1 = Format(jdat(0), ma.ml.kfa()) : If Len(a1) < 6 Then a1 = Space(6 - Len(a1)) & a1
                         tkq() : PrintLine(iqa, ma.ml.oif()) : PrintLine(iqa, ikv + 2300) : PrintLine(iqa, ma.ml.oig()) : PrintLine(iqa, ikw)
-                        PrintLine(iqa, ma.ml.oih()) : PrintLine(iqa, ilc) : PrintLine(iqa, ma.ml.oii()) : PrintLine(iqa, a1)
+                        PrintLine(iqa, ma.ml.oih()) : PrintLine(iqa, ilc) : PrintLine(iqa, ma.ml.oii()) : PrintLine(iqa, a1) : tkr()
 
                         a1 = Format(ma.mh.SonotaJisinRyoku(1, 2), ma.ml.kfa()) : If Len(a1) < 6 Then a1 = Space(6 - Len(a1)) & a1
                         tkq() : PrintLine(iqa, ma.ml.oif()) : PrintLine(iqa, ikv + 4300) : PrintLine(iqa, ma.ml.oig()) : PrintLine(iqa, ikw)
