@@ -89,33 +89,41 @@ Partial Public Class maincad
 
                     If mh.SentakuZumiChk Then '選択済みCHKがtrueの時
 
-                        For i = 1 To mh.SankakuDataCount
-                            For ii = 1 To mh.LineCount
-                                If mh.CadData(ii, 8) = mh.Kaisu And (mh.CadData(ii, 0) = 5 Or mh.CadData(ii, 0) = 500) And mh.CadData(ii, 7) = 5 And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 2)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 2)) Then '2点の時
+                        For ii = 1 To mh.LineCount
+                            iim = 0
+                            iiw = 0
+                            For i = 1 To mh.SankakuDataCount
+                                If iim = 0 And mh.CadData(ii, 8) = mh.Kaisu And (mh.CadData(ii, 0) = 5 Or mh.CadData(ii, 0) = 500) And mh.CadData(ii, 7) = 5 And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 2)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 2)) Then '2点の時
                                     ' With several candidates the typed coordinates are not used,
                                     ' and each matched endpoint is shifted by the offset alone.
                                     ' For example, (100, 200) with offset (5, -10) becomes (105,
                                     ' 190).
                                     mh.CadData(ii, 1) = mh.CadData(ii, 1) + imq
                                     mh.CadData(ii, 2) = mh.CadData(ii, 2) + imr
+                                    iim = 1
                                     If mh.CadData(ii, 0) = 500 Then iit = 1
-                                ElseIf mh.CadData(ii, 8) = mh.Kaisu And (mh.CadData(ii, 0) = 5 Or mh.CadData(ii, 0) = 500) And mh.CadData(ii, 7) = 5 And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 4)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 4)) Then
+                                ElseIf iiw = 0 And mh.CadData(ii, 8) = mh.Kaisu And (mh.CadData(ii, 0) = 5 Or mh.CadData(ii, 0) = 500) And mh.CadData(ii, 7) = 5 And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 4)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 4)) Then
                                     mh.CadData(ii, 3) = mh.CadData(ii, 3) + imq
                                     mh.CadData(ii, 4) = mh.CadData(ii, 4) + imr
+                                    iiw = 1
                                     If mh.CadData(ii, 0) = 500 Then iit = 1
                                 End If
                             Next
                         Next
                     Else
-                        For i = 1 To mh.SankakuDataCount
-                            For ii = 1 To mh.LineCount
-                                If mh.CadData(ii, 8) = mh.Kaisu And (mh.CadData(ii, 0) = 5 Or mh.CadData(ii, 0) = 500 Or (補助線表示ToolStripMenuItem.Checked = True And mh.CadData(ii, 0) = 1)) And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 2)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 2)) Then
+                        For ii = 1 To mh.LineCount
+                            iim = 0
+                            iiw = 0
+                            For i = 1 To mh.SankakuDataCount
+                                If iim = 0 And mh.CadData(ii, 8) = mh.Kaisu And (mh.CadData(ii, 0) = 5 Or mh.CadData(ii, 0) = 500 Or (補助線表示ToolStripMenuItem.Checked = True And mh.CadData(ii, 0) = 1)) And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 2)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 2)) Then
                                     mh.CadData(ii, 1) = mh.CadData(ii, 1) + imq
                                     mh.CadData(ii, 2) = mh.CadData(ii, 2) + imr
+                                    iim = 1
                                     If mh.CadData(ii, 0) = 500 Then iit = 1
-                                ElseIf mh.CadData(ii, 8) = mh.Kaisu And (mh.CadData(ii, 0) = 5 Or mh.CadData(ii, 0) = 500 Or (補助線表示ToolStripMenuItem.Checked = True And mh.CadData(ii, 0) = 1)) And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 4)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 4)) Then
+                                ElseIf iiw = 0 And mh.CadData(ii, 8) = mh.Kaisu And (mh.CadData(ii, 0) = 5 Or mh.CadData(ii, 0) = 500 Or (補助線表示ToolStripMenuItem.Checked = True And mh.CadData(ii, 0) = 1)) And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 4)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 4)) Then
                                     mh.CadData(ii, 3) = mh.CadData(ii, 3) + imq
                                     mh.CadData(ii, 4) = mh.CadData(ii, 4) + imr
+                                    iiw = 1
                                     If mh.CadData(ii, 0) = 500 Then iit = 1
                                 End If
                             Next
@@ -161,17 +169,21 @@ Partial Public Class maincad
 
                         Next
                     Else
-                        For i = 1 To mh.SankakuDataCount
-                            For ii = 1 To mh.LineCount
+                        For ii = 1 To mh.LineCount
+                            iim = 0
+                            iiw = 0
+                            For i = 1 To mh.SankakuDataCount
 
                                 If mh.CadData(ii, 8) = mh.Kaisu And mh.CadData(ii, 0) = 14 And mh.CadData(ii, 6) = mh.YukaKukakuHoko And mh.CadData(ii, 7) = 5 Then
 
-                                    If mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 2)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 2)) Then
+                                    If iim = 0 And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 2)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 2)) Then
                                         mh.CadData(ii, 1) = mh.CadData(ii, 1) + imq
                                         mh.CadData(ii, 2) = mh.CadData(ii, 2) + imr
-                                    ElseIf mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 4)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 4)) Then
+                                        iim = 1
+                                    ElseIf iiw = 0 And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 4)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 4)) Then
                                         mh.CadData(ii, 3) = mh.CadData(ii, 3) + imq
                                         mh.CadData(ii, 4) = mh.CadData(ii, 4) + imr
+                                        iiw = 1
                                     End If
 
                                 End If
@@ -209,17 +221,21 @@ Partial Public Class maincad
 
                         Next
                     Else
-                        For i = 1 To mh.SankakuDataCount
-                            For ii = 1 To mh.LineCount
+                        For ii = 1 To mh.LineCount
+                            iim = 0
+                            iiw = 0
+                            For i = 1 To mh.SankakuDataCount
 
                                 If mh.CadData(ii, 8) = mh.Kaisu And mh.CadData(ii, 0) = 14 And mh.CadData(ii, 6) = mh.YukaKukakuHoko Then
 
-                                    If mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 2)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 2)) Then
+                                    If iim = 0 And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 2)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 2)) Then
                                         mh.CadData(ii, 1) = mh.CadData(ii, 1) + imq
                                         mh.CadData(ii, 2) = mh.CadData(ii, 2) + imr
-                                    ElseIf mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 4)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 4)) Then
+                                        iim = 1
+                                    ElseIf iiw = 0 And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 4)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 4)) Then
                                         mh.CadData(ii, 3) = mh.CadData(ii, 3) + imq
                                         mh.CadData(ii, 4) = mh.CadData(ii, 4) + imr
+                                        iiw = 1
                                     End If
 
                                 End If
@@ -269,15 +285,19 @@ Partial Public Class maincad
 
                     Next
                 Else
-                    For i = 1 To mh.SankakuDataCount
-                        For ii = 1 To mh.LineCount
+                    For ii = 1 To mh.LineCount
+                        iim = 0
+                        iiw = 0
+                        For i = 1 To mh.SankakuDataCount
 
-                            If mh.CadData(ii, 8) = mh.Kaisu And (mh.CadData(ii, 0) = 4 Or (補助線表示ToolStripMenuItem.Checked = True And mh.CadData(ii, 0) = 1)) And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 2)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 2)) Then
+                            If iim = 0 And mh.CadData(ii, 8) = mh.Kaisu And (mh.CadData(ii, 0) = 4 Or (補助線表示ToolStripMenuItem.Checked = True And mh.CadData(ii, 0) = 1)) And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 2)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 2)) Then
                                 mh.CadData(ii, 1) = mh.CadData(ii, 1) + imq
                                 mh.CadData(ii, 2) = mh.CadData(ii, 2) + imr
-                            ElseIf mh.CadData(ii, 8) = mh.Kaisu And (mh.CadData(ii, 0) = 4 Or (補助線表示ToolStripMenuItem.Checked = True And mh.CadData(ii, 0) = 1)) And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 4)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 4)) Then
+                                iim = 1
+                            ElseIf iiw = 0 And mh.CadData(ii, 8) = mh.Kaisu And (mh.CadData(ii, 0) = 4 Or (補助線表示ToolStripMenuItem.Checked = True And mh.CadData(ii, 0) = 1)) And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 4)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 4)) Then
                                 mh.CadData(ii, 3) = mh.CadData(ii, 3) + imq
                                 mh.CadData(ii, 4) = mh.CadData(ii, 4) + imr
+                                iiw = 1
                             End If
                             If mh.CadData(ii, 0) = 4 Then
                                 If mh.CadData(ii, 2) = mh.CadData(ii, 4) Then
@@ -332,15 +352,19 @@ Partial Public Class maincad
 
                     Next
                 Else
-                    For i = 1 To mh.SankakuDataCount
-                        For ii = 1 To mh.LineCount
+                    For ii = 1 To mh.LineCount
+                        iim = 0
+                        iiw = 0
+                        For i = 1 To mh.SankakuDataCount
 
-                            If mh.CadData(ii, 8) = mh.Kaisu And (mh.CadData(ii, 0) = 41 Or (補助線表示ToolStripMenuItem.Checked = True And mh.CadData(ii, 0) = 1)) And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 2)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 2)) Then
+                            If iim = 0 And mh.CadData(ii, 8) = mh.Kaisu And (mh.CadData(ii, 0) = 41 Or (補助線表示ToolStripMenuItem.Checked = True And mh.CadData(ii, 0) = 1)) And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 2)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 2)) Then
                                 mh.CadData(ii, 1) = mh.CadData(ii, 1) + imq
                                 mh.CadData(ii, 2) = mh.CadData(ii, 2) + imr
-                            ElseIf mh.CadData(ii, 8) = mh.Kaisu And (mh.CadData(ii, 0) = 41 Or (補助線表示ToolStripMenuItem.Checked = True And mh.CadData(ii, 0) = 1)) And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 4)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 4)) Then
+                                iim = 1
+                            ElseIf iiw = 0 And mh.CadData(ii, 8) = mh.Kaisu And (mh.CadData(ii, 0) = 41 Or (補助線表示ToolStripMenuItem.Checked = True And mh.CadData(ii, 0) = 1)) And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 4)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 4)) Then
                                 mh.CadData(ii, 3) = mh.CadData(ii, 3) + imq
                                 mh.CadData(ii, 4) = mh.CadData(ii, 4) + imr
+                                iiw = 1
                             End If
                             If mh.CadData(ii, 0) = 41 Then
                                 If mh.CadData(ii, 2) = mh.CadData(ii, 4) Then
@@ -385,15 +409,19 @@ Partial Public Class maincad
 
                     Next
                 Else
-                    For i = 1 To mh.SankakuDataCount
-                        For ii = 1 To mh.LineCount
+                    For ii = 1 To mh.LineCount
+                        iim = 0
+                        iiw = 0
+                        For i = 1 To mh.SankakuDataCount
 
-                            If mh.CadData(ii, 8) = mh.Kaisu And ((補助線表示ToolStripMenuItem.Checked = True And mh.CadData(ii, 0) = 1) Or mh.CadData(ii, 0) = 13) And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 2)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 2)) Then
+                            If iim = 0 And mh.CadData(ii, 8) = mh.Kaisu And ((補助線表示ToolStripMenuItem.Checked = True And mh.CadData(ii, 0) = 1) Or mh.CadData(ii, 0) = 13) And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 2)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 2)) Then
                                 mh.CadData(ii, 1) = mh.CadData(ii, 1) + imq
                                 mh.CadData(ii, 2) = mh.CadData(ii, 2) + imr
-                            ElseIf mh.CadData(ii, 8) = mh.Kaisu And ((補助線表示ToolStripMenuItem.Checked = True And mh.CadData(ii, 0) = 1) Or mh.CadData(ii, 0) = 13) And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 4)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 4)) Then
+                                iim = 1
+                            ElseIf iiw = 0 And mh.CadData(ii, 8) = mh.Kaisu And ((補助線表示ToolStripMenuItem.Checked = True And mh.CadData(ii, 0) = 1) Or mh.CadData(ii, 0) = 13) And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 4)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 4)) Then
                                 mh.CadData(ii, 3) = mh.CadData(ii, 3) + imq
                                 mh.CadData(ii, 4) = mh.CadData(ii, 4) + imr
+                                iiw = 1
                             End If
 
                         Next
@@ -430,16 +458,20 @@ Partial Public Class maincad
                             End If
                         Next
                     Else
-                        For i = 1 To mh.SankakuDataCount
-                            For ii = 1 To mh.LineCount
+                        For ii = 1 To mh.LineCount
+                            iim = 0
+                            iiw = 0
+                            For i = 1 To mh.SankakuDataCount
 
                                 If mh.CadData(ii, 8) = mh.Kaisu And mh.CadData(ii, 0) = 13 And mh.CadData(ii, 7) = 5 Then
-                                    If mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 2)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 2)) Then
+                                    If iim = 0 And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 2)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 2)) Then
                                         mh.CadData(ii, 1) = mh.CadData(ii, 1) + imq
                                         mh.CadData(ii, 2) = mh.CadData(ii, 2) + imr
-                                    ElseIf mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 4)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 4)) Then
+                                        iim = 1
+                                    ElseIf iiw = 0 And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 4)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 4)) Then
                                         mh.CadData(ii, 3) = mh.CadData(ii, 3) + imq
                                         mh.CadData(ii, 4) = mh.CadData(ii, 4) + imr
+                                        iiw = 1
                                     End If
 
                                 End If
@@ -469,16 +501,20 @@ Partial Public Class maincad
 
                         Next
                     Else
-                        For i = 1 To mh.SankakuDataCount
-                            For ii = 1 To mh.LineCount
+                        For ii = 1 To mh.LineCount
+                            iim = 0
+                            iiw = 0
+                            For i = 1 To mh.SankakuDataCount
 
-                                If mh.CadData(ii, 8) = mh.Kaisu And ((補助線表示ToolStripMenuItem.Checked = True And mh.CadData(ii, 0) = 1) Or mh.CadData(ii, 0) = 13) And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 2)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 2)) Then
+                                If iim = 0 And mh.CadData(ii, 8) = mh.Kaisu And ((補助線表示ToolStripMenuItem.Checked = True And mh.CadData(ii, 0) = 1) Or mh.CadData(ii, 0) = 13) And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 2)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 2)) Then
                                     mh.CadData(ii, 1) = mh.CadData(ii, 1) + imq
                                     mh.CadData(ii, 2) = mh.CadData(ii, 2) + imr
+                                    iim = 1
 
-                                ElseIf mh.CadData(ii, 8) = mh.Kaisu And ((補助線表示ToolStripMenuItem.Checked = True And mh.CadData(ii, 0) = 1) Or mh.CadData(ii, 0) = 13) And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 4)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 4)) Then
+                                ElseIf iiw = 0 And mh.CadData(ii, 8) = mh.Kaisu And ((補助線表示ToolStripMenuItem.Checked = True And mh.CadData(ii, 0) = 1) Or mh.CadData(ii, 0) = 13) And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 4)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 4)) Then
                                     mh.CadData(ii, 3) = mh.CadData(ii, 3) + imq
                                     mh.CadData(ii, 4) = mh.CadData(ii, 4) + imr
+                                    iiw = 1
                                 End If
 
                             Next
@@ -916,11 +952,21 @@ skp:
                     Next
                 End If
             End If
+            戻るToolStripMenuItem.Enabled = True
+            ToolStrip戻る.Enabled = True
+            mh.HozonCHK = True
         Else
             ' With WorkStyle 5 and ine False, the buffered rows are first appended unchanged and
             ' the shifted copies are appended after them, so 2 × ina rows are added. Otherwise
             ' only the shifted copies are added. For example, ina 3 with LineCount 100 ends at 106
             ' here and at 103 otherwise.
+            If mh.LineCount + If(mh.WorkStyle = 5 And ine = False, ina * 2, ina) > 1000 Then
+                MessageBox.Show(ml.ohx(), ml.ohy(), MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                Panel属性移動.Visible = False
+                mh.drawFlag = False
+                Call GamenSaihyoji()
+                Exit Sub
+            End If
             If mh.WorkStyle = 5 And ine = False Then
                 For i = 1 To ina
                     For ii = 0 To 15
