@@ -236,6 +236,7 @@ Partial Public Class maincad
         ' Stops the normal path from falling through into ErrorEnd and closing the form.
         Exit Sub
 ErrorEnd:
+        FileClose(iqa)
         Me.Close()
     End Sub
 
