@@ -247,6 +247,7 @@ Partial Public Class maincad
         GroupBox2.Enabled() = True
         System.Windows.Forms.Application.DoEvents()
 
+        Panel入力状態.Enabled = True
         ToolStrip1.Enabled() = True
         TabControl1.Enabled() = True
 
