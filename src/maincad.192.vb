@@ -181,9 +181,9 @@ Partial Public Class maincad
                 mh.SinData(mh.SinCount + j + 1, 4) = 100000
                 '２－４－１min Z軸２－１－９であれば－９を除去
                 mh.SinData(mh.SinCount + j + 1, 7) = 2
-                ' Unlike the horizontal pass, column 9 receives i. That is the index of the first
-                ' matching type-4 line, or LineCount + 1 when none matched.
-                mh.SinData(mh.SinCount + j + 1, 9) = i
+                ' As in the horizontal pass, column 9 receives the list position, so vertical lines
+                ' are numbered 1 to XSinCount.
+                mh.SinData(mh.SinCount + j + 1, 9) = j + 1
             Else
                 mh.SinData(mh.SinCount + j + 1, 0) = 1
                 mh.SinData(mh.SinCount + j + 1, 1) = Val(ListBox1.Items(j).ToString) - 50000
@@ -191,7 +191,7 @@ Partial Public Class maincad
                 mh.SinData(mh.SinCount + j + 1, 2) = -100000
                 mh.SinData(mh.SinCount + j + 1, 4) = 100000
                 mh.SinData(mh.SinCount + j + 1, 7) = 9
-                mh.SinData(mh.SinCount + j + 1, 9) = i
+                mh.SinData(mh.SinCount + j + 1, 9) = j + 1
             End If
         Next j
         mh.SinCount = mh.SinCount + ListBox1.Items.Count
@@ -309,6 +309,7 @@ Partial Public Class maincad
         Dim i As Integer
         '面積実体区画の黒枠をかく
         If mh.MensekiCount = 0 Then
+            mypen.Dispose()
             Exit Sub
         End If
         ' This assignment changes the shared mh.Kaisu, and the change persists after this method
@@ -320,6 +321,7 @@ Partial Public Class maincad
         '黒枠を描画
         For i = 0 To mh.MensekiCount - 1
             If Val(mh.MensekiData(i, 0)) = mh.Kaisu Then
+                mypen.Dispose()
                 If Val(mh.MensekiData(i, 7)) = 2 Then
                     mypen = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(153, 51, 204)))
                 ElseIf Val(mh.MensekiData(i, 7)) = 3 Then
@@ -343,6 +345,7 @@ k300:
         For i = 0 To mh.MensekiCount - 1
             If Val(mh.MensekiData(i, 0)) = mh.Kaisu Then
                 If Val(mh.MensekiData(i, 7)) = 4 Then
+                    mypen.Dispose()
                     mypen = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(0, 128, 0)))
                     mypen.Width = 120
                     M(1) = Int(Val(mh.MensekiData(i, 1)))
@@ -357,6 +360,7 @@ k300:
         For i = 0 To mh.MensekiCount - 1
             If Val(mh.MensekiData(i, 0)) = mh.Kaisu Then
                 If Val(mh.MensekiData(i, 7)) = 1 Then
+                    mypen.Dispose()
                     mypen = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 255)))
                     mypen.Width = 120
                     M(1) = Int(Val(mh.MensekiData(i, 1)))
@@ -370,6 +374,7 @@ k300:
         For i = 0 To mh.MensekiCount - 1
             If Val(mh.MensekiData(i, 0)) = mh.Kaisu Then
                 If Val(mh.MensekiData(i, 9)) = 5 Then
+                    mypen.Dispose()
                     mypen = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
                     mypen.Width = 120
                     M(1) = Int(Val(mh.MensekiData(i, 1)))
@@ -380,6 +385,7 @@ k300:
                 End If
             End If
         Next
+        mypen.Dispose()
         Exit Sub
     End Sub
 End Class
