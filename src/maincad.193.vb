@@ -13,6 +13,7 @@ Partial Public Class maincad
 
 
         If mh.KabetyoCount = 0 Then
+            pen1.Dispose()
             Exit Sub
         End If
 
@@ -22,6 +23,7 @@ Partial Public Class maincad
         For i = 0 To mh.KabetyoCount - 1
             If Val(mh.KabetyoData(i, 0)) = mh.Kaisu Then
                 If Val(mh.KabetyoData(i, 7)) = 2 Then
+                    pen1.Dispose()
                     If Val(mh.KabetyoData(i, 9)) = 5 Then
                         pen1 = New Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
                     Else
@@ -42,6 +44,7 @@ Partial Public Class maincad
         For i = 0 To mh.KabetyoCount - 1
             If Val(mh.KabetyoData(i, 0)) = mh.Kaisu Then
                 If Val(mh.KabetyoData(i, 7)) = 1 Then
+                    pen1.Dispose()
                     If Val(mh.KabetyoData(i, 9)) = 5 Then
                         pen1 = New Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
                     Else
@@ -56,6 +59,7 @@ Partial Public Class maincad
                 End If
             End If
         Next i
+        pen1.Dispose()
     End Sub
 
     ''' <summary>
@@ -69,6 +73,7 @@ Partial Public Class maincad
 
 
         If mh.BunkatuCount = 0 Then
+            pen1.Dispose()
             Exit Sub
         End If
 
@@ -81,6 +86,7 @@ Partial Public Class maincad
                 If Val(mh.BunkatuData(i, 9)) = 5 Then
                     GoTo NEXT_i1
                 End If
+                pen1.Dispose()
                 pen1 = New Pen(ColorTranslator.FromOle(RGB(0, 150, 255)))
                 pen1.Width = 50
                 spx(1) = Int(Val(mh.BunkatuData(i, 1)))
@@ -95,6 +101,7 @@ NEXT_i1:
         For i = 0 To mh.BunkatuCount - 1
             If Val(mh.BunkatuData(i, 0)) = mh.Kaisu And Val(mh.BunkatuData(i, 7)) = 1 Then
                 If Val(mh.BunkatuData(i, 9)) = 5 Then
+                    pen1.Dispose()
                     pen1 = New Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
                     pen1.Width = 50
                     spx(1) = Int(Val(mh.BunkatuData(i, 1)))
@@ -106,6 +113,7 @@ NEXT_i1:
             End If
         Next i
 
+        pen1.Dispose()
     End Sub
     ''' <summary>
     ''' Draws the type 2 division walls as two width-30 lines, 60 units on each side of the centre
@@ -118,6 +126,7 @@ NEXT_i1:
         Dim spA7, spA6, spk As Object
 
         If mh.BunkatuCount = 0 Then
+            pen1.Dispose()
             Exit Sub
         End If
 
@@ -128,6 +137,7 @@ NEXT_i1:
                     GoTo NEXT_i1
                 End If
 
+                pen1.Dispose()
                 ' Rows with column 8 = 2 are green and are hidden when iiu is 5 or 8. Marked rows
                 ' are drawn by the second loop whatever iiu or column 8 hold.
                 If Val(mh.BunkatuData(i, 8)) = 2 Then
@@ -205,6 +215,7 @@ NEXT_i1:
         For i = 0 To mh.BunkatuCount - 1
             If Val(mh.BunkatuData(i, 0)) = mh.Kaisu And Val(mh.BunkatuData(i, 7)) = 2 Then
                 If Val(mh.BunkatuData(i, 9)) = 5 Then
+                    pen1.Dispose()
                     pen1 = New Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
                     pen1.Width = 30
                     ' This geometry repeats the first loop. A change to the offsets or the end
@@ -253,5 +264,6 @@ NEXT_i1:
                 End If
             End If
         Next i
+        pen1.Dispose()
     End Sub
 End Class
