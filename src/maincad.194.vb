@@ -119,6 +119,9 @@ Partial Public Class maincad
         Next
 
         iny.ScaleTransform(1, -1)
+        fo.Dispose()
+        fore.Dispose()
+        sf.Dispose()
 
 
     End Sub
