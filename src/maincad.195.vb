@@ -65,7 +65,6 @@ Partial Public Class maincad
                 Text地耐力重量4.Text = Text地耐力重量1.Text
                 d = Val(Text布基礎合計重.Text)
                 Text地耐力重量0.Text = Format(d, ml.kfa)
-                Text地耐力重量0.Text = Val(Text布基礎合計重.Text)
                 s2 = Val(Text地耐力重量1.Text) + Val(Text地耐力重量0.Text)
             ElseIf ma.mh.Kaidate = 1 Then
                 '二階建ての場合------
