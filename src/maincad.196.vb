@@ -158,7 +158,7 @@ Partial Public Class maincad
 
                 tmp当初重量 = 0
                 If Val(Text地耐力床面2.Text) > 0 Then
-                    tmp当初重量 = Val(Text地耐力重量2.Text) / Val(Text地耐力床面2.Text) + tmp地耐力弱点
+                    tmp当初重量 = (Val(Text地耐力重量2.Text) + Val(Text地耐力重量3.Text)) / Val(Text地耐力床面2.Text) + tmp地耐力弱点
                 End If
                 tmp当初重量 = Fix(tmp当初重量 * 100 + 0.9) / 100
                 Text布地耐力その他均.Text = Format(tmp当初重量, ml.kfa)
@@ -548,6 +548,10 @@ Partial Public Class maincad
 
         tmp短辺 = Val(Text詳細建物短辺長1.Text)
         tmp長辺 = Val(Text詳細建物長辺長1.Text)
+        If tmp長辺 = 0 Then
+            Text軒の出係数1.Text = ""
+            Exit Sub
+        End If
         ' The overhang adds to both ends of each side, so it is counted twice.
         tmp延長 = Val(Text軒の出1.Text) * 2
         ' Ratio of the plan area including the overhang to the plan area without it. For example,
