@@ -12,7 +12,7 @@ Partial Public Class maincad
 
         ' Val gives 0 for empty or non-numeric text, so a blank short side is caught here as well
         ' as an explicit zero.
-        If Val(Text詳細建物短辺長2.Text) = 0 Then
+        If Val(Text詳細建物短辺長2.Text) = 0 Or Val(Text詳細建物長辺長2.Text) = 0 Then
             MessageBox.Show("何も入力されていません", "見落としは無いかな", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
             Exit Sub
         End If
@@ -90,11 +90,11 @@ Partial Public Class maincad
             ElseIf xme <= yme Then
                 ' The smaller span always goes to the short-side box. On a tie, X is treated as
                 ' the short side.
-                Text詳細建物短辺長1.Text = Format(xme, "p4")
-                Text詳細建物長辺長1.Text = Format(yme, "p4")
+                Text詳細建物短辺長1.Text = Format(xme, "f4")
+                Text詳細建物長辺長1.Text = Format(yme, "f4")
             Else
-                Text詳細建物短辺長1.Text = Format(yme, "p4")
-                Text詳細建物長辺長1.Text = Format(xme, "p4")
+                Text詳細建物短辺長1.Text = Format(yme, "f4")
+                Text詳細建物長辺長1.Text = Format(xme, "f4")
             End If
         End If
         ' Any change of eave choice invalidates the roof results, so they are marked uncalculated.
@@ -181,11 +181,11 @@ Partial Public Class maincad
                     Text軒の出係数2.Text = ""
                 End If
             ElseIf xme <= yme Then
-                Text詳細建物短辺長2.Text = Format(xme, "p4")
-                Text詳細建物長辺長2.Text = Format(yme, "p4")
+                Text詳細建物短辺長2.Text = Format(xme, "f4")
+                Text詳細建物長辺長2.Text = Format(yme, "f4")
             Else
-                Text詳細建物短辺長2.Text = Format(yme, "p4")
-                Text詳細建物長辺長2.Text = Format(xme, "p4")
+                Text詳細建物短辺長2.Text = Format(yme, "f4")
+                Text詳細建物長辺長2.Text = Format(xme, "f4")
             End If
         End If
         Label屋根重量2.Text = "未計算"
