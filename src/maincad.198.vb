@@ -316,7 +316,7 @@ Partial Public Class maincad
             If Check布基礎概算.Checked Then
                 Group布基礎概算.BackColor = Color.FromArgb(230, 255, 230)
             Else
-                Groupベタ基礎.BackColor = Color.FromArgb(230, 255, 230)
+                Groupベタ基礎概算.BackColor = Color.FromArgb(230, 255, 230)
             End If
         End If
 
