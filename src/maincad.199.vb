@@ -203,6 +203,7 @@ FloorPolygon:
             System.Windows.Forms.MessageBox.Show(ma.ml.odp(), ma.ml.ғ(), Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Information, Windows.Forms.MessageBoxDefaultButton.Button1)
         End If
         polygonCount = 0
+        area = 0.0#
         For areaNo = 1 To ma.mh.KobetuMensekiCount
             ma.mh.TakakuCount = 1
             sum = 0.0#
