@@ -96,7 +96,7 @@ Partial Public Class maincad
             ' returned.
             TEMPHOUTEI2 = Dir(mh.YomikomiFileName, FileAttribute.Hidden)
             Dim dt As DateTime = DateTime.Now
-            Me.起動日付 = dt.ToLongDateString()
+            Me.起動日付 = dt.Date
             mh.KidoTime = dt.ToLongTimeString()
             If TEMPHOUTEI2 = "" Then
                 ' This instance owns the record named in mh.KanriPCname only while
@@ -113,7 +113,7 @@ Partial Public Class maincad
                 Me.ファイル番号 = FreeFile()
                 FileOpen(Me.ファイル番号, mh.YomikomiFileName, OpenMode.Output)
                 PrintLine(Me.ファイル番号, mh.Hostname)
-                PrintLine(Me.ファイル番号, Me.起動日付)
+                PrintLine(Me.ファイル番号, Me.起動日付.ToLongDateString())
                 PrintLine(Me.ファイル番号, mh.KidoTime)
                 FileClose(Me.ファイル番号)
                 SetAttr(mh.YomikomiFileName, FileAttribute.Hidden)
