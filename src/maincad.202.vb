@@ -103,6 +103,7 @@ Partial Public Class maincad
             If mh.重小屋裏面積(1) = 0 Then
 
                 Text小屋裏面積2.Text = ""
+                Text小屋裏面積11.Text = ""
 
             ElseIf iw_n = iw_count Then
 
