@@ -65,6 +65,7 @@ Partial Public Class maincad
 
         End If
 
+        myFont.Dispose()
         myFont = New Font(ml.Ό, 8, FontStyle.Regular)
         mozi = ml.nsp & mh.VERSION & ml.mfo
         textPosiX = mh.PLeft
@@ -77,6 +78,7 @@ Partial Public Class maincad
         g.DrawString(mozi, myFont, System.Drawing.Brushes.Black, textPosiX, textPosiY)
 
         MojiSize = 72
+        myFont.Dispose()
         myFont = New Font(ml.Ό, MojiSize, FontStyle.Bold)
         mozi = ml.nsq
 
@@ -111,6 +113,7 @@ Partial Public Class maincad
         g.DrawString(mozi, myFont, System.Drawing.Brushes.Gray, textPosiX, textPosiY)
 
         MojiSize = 12
+        myFont.Dispose()
         myFont = New Font(mh.InsatuFont, MojiSize, FontStyle.Regular)
         If mh.ベタ基礎印刷Chk = False Then
             If ikf = 1 And irr = 1 Then
@@ -161,6 +164,7 @@ Partial Public Class maincad
 
         If mh.ベタ基礎印刷頁有 Then
             MojiSize = 10.5
+            myFont.Dispose()
             myFont = New Font(mh.InsatuFont, MojiSize, FontStyle.Regular)
             mozi = ml.nsy & CStr(ije) & ml.nsz
             mozi_size = g.MeasureString(mozi, myFont, 1000, sf)
@@ -170,6 +174,10 @@ Partial Public Class maincad
             g.DrawString(mozi, myFont, System.Drawing.Brushes.Black, textPosiX, textPosiY)
         End If
 
+        myFont.Dispose()
+        sf.Dispose()
+        myBrush.Dispose()
+        myPen.Dispose()
     End Sub
 
 
