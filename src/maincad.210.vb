@@ -89,6 +89,7 @@ Partial Public Class maincad
 
 
         FSizeF = 9.0#
+        Font0.Dispose()
         Font0 = New Font(mh.InsatuFont, FSizeF, FontStyle.Regular)
 
         PenΞ.Width = 0.2#
@@ -428,6 +429,11 @@ Partial Public Class maincad
             End If
 
         End If
+
+        Font0.Dispose()
+        fsn.Dispose()
+        Brush0.Dispose()
+        PenΞ.Dispose()
 
     End Sub
 End Class
