@@ -116,6 +116,7 @@ Partial Public Class maincad
         Rct2(2) = Int(y1)
 
 
+        linePen.Dispose()
         linePen = New Pen(Brushes.Black)
 
         linePen.Width = 30
@@ -134,6 +135,7 @@ Partial Public Class maincad
         g.DrawLine(linePen, 0, Rct2(2), 0, -Rct2(2))
         g.DrawLine(linePen, -Rct2(1), 0, Rct2(1), 0)
 
+        BackBrush.Dispose()
         BackBrush = New SolidBrush(Color.Black)
 
         ' Flips y back so text is not drawn mirrored; each flip is paired with one that restores
@@ -141,6 +143,7 @@ Partial Public Class maincad
         g.ScaleTransform(1, -1)
 
         pf = (900 / (1 + ZmY0))
+        fu.Dispose()
 
         If ma.mh.InsatuFont = ma.ml.Ό Then
         fu = New Font(ma.ml.kty, pf, FontStyle.Regular)
@@ -166,9 +169,11 @@ Partial Public Class maincad
         g.ScaleTransform(1, -1)
 
 
+        BackBrush.Dispose()
         BackBrush = New SolidBrush(Color.Black)
 
         pf = (600 / (1 + ZmY0))
+        fu.Dispose()
 
         '分割枠1
         If ma.mh.InsatuFont = ma.ml.Ό Then
@@ -212,6 +217,7 @@ Partial Public Class maincad
                 GoTo jmpNext1
             End If
 
+            linePen.Dispose()
             linePen = New Pen(Brushes.Black)
             linePen.DashStyle = System.Drawing.Drawing2D.DashStyle.Dot
 
@@ -261,6 +267,7 @@ jmpNext1:
                 GoTo jmpNext2
             End If
 
+            linePen.Dispose()
             linePen = New Pen(Brushes.Black)
             linePen.DashStyle = System.Drawing.Drawing2D.DashStyle.Dot
 
@@ -275,6 +282,10 @@ jmpNext1:
             g.DrawLine(linePen, -Rct2(1), -Rct2(3), Rct2(1), -Rct2(3))
 jmpNext2:
         Next
+
+        linePen.Dispose()
+        BackBrush.Dispose()
+        fu.Dispose()
 
     End Sub
 
