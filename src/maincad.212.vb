@@ -41,6 +41,7 @@ Partial Public Class maincad
         Dim SheetName As String
         Dim zz(0 To 4) As Integer, zeyaflg As Integer
         Dim PrintX As Single, PrintY As Single
+        Try
         ' With no lines, the method returns before the area and wall-length passes too, even if
         ' those tables hold rows.
         If mh.LineCount = 0 Then Exit Sub
@@ -56,6 +57,7 @@ Partial Public Class maincad
             ページ数table = mh.ベタ基礎印刷MMkai
         End If
 
+        fn.Dispose()
         ' The same family choice is repeated for the wall-length text.
         If mh.InsatuFont = ml.Ό Then
             fn = New Font(ml.kty, x, FontStyle.Regular)
@@ -105,6 +107,7 @@ Partial Public Class maincad
             ' through and are drawn thicker in purple. The current-floor pass below uses the
             ' opposite filter.
             If SheetName <> ml.ҹ Then
+                Pen1.Dispose()
                 Pen1 = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))
                 Pen1.Width = 20
                 Pen1.DashStyle = Drawing2D.DashStyle.Solid
@@ -115,6 +118,7 @@ Partial Public Class maincad
                 GoTo Aj225
             End If
 
+            Pen1.Dispose()
             Pen1 = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(153, 0, 204)))
             Pen1.Width = 30
             Pen1.DashStyle = Drawing2D.DashStyle.Solid
@@ -126,6 +130,7 @@ Aj225:
         Next I
 
         ' Labels on the comparison floor are drawn in the same purple as its named outlines.
+        B1.Dispose()
         B1 = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(153, 0, 204)))
 
         If mh.Kaku4Count > 0 Then
@@ -378,6 +383,7 @@ aa6880:
 
             ' Column 15 = 1 marks the green variant. When TaiyoPmenseki is 0, both its outline and
             ' its label are hidden.
+            Pen1.Dispose()
             If mh.CadData(I, 15) = 1 Then
                 If mh.TaiyoPmenseki = 0 Then GoTo aa45510
                 Pen1 = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(4, 124, 32)))
@@ -471,6 +477,7 @@ aa45510:
                         End If
 
                         If Tencount = 4 Then
+                            B1.Dispose()
                             If mh.CadData(I, 15) = 1 Then
                                 If mh.TaiyoPmenseki = 0 Then Exit For
                                 B1 = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(4, 124, 32)))
@@ -521,6 +528,7 @@ aa1A987:
                     ElseIf Tencount = 4 Then
                         w1(3, 0) = mh.CadData(I, 1)
                         w1(3, 1) = mh.CadData(I, 2)
+                        B1.Dispose()
                         If mh.CadData(I, 15) = 1 Then
                             If mh.TaiyoPmenseki = 0 Then Exit For
                             B1 = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(4, 124, 32)))
@@ -567,6 +575,7 @@ aa587400:
                 GoTo aa2225
             End If
 
+            Pen1.Dispose()
             Pen1 = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(0, 128, 128)))
             Pen1.Width = 50
             Pen1.DashStyle = Drawing2D.DashStyle.Solid
@@ -581,6 +590,7 @@ aa2226:
 
         ' This must follow the section label passes, which leave B1 green or red. It also sets the
         ' brush colour when the jump for ページ数table 1 skipped the purple setup.
+        B1.Dispose()
         B1 = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(0, 128, 128)))
 
         If mh.Kaku4Count > 0 Then
@@ -835,6 +845,7 @@ aa6988:
             ' 1.
             For I = 0 To mh.MensekiCount - 1
                 If Val(mh.MensekiData(I, 0)) = ページ数table Then
+                    Pen1.Dispose()
                     If Val(mh.MensekiData(I, 7)) = 2 Then
                         Pen1 = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(153, 51, 204)))
                     ElseIf Val(mh.MensekiData(I, 7)) = 3 Then
@@ -859,6 +870,7 @@ gya1:
             For I = 0 To mh.MensekiCount - 1
                 If Val(mh.MensekiData(I, 0)) = ページ数table Then
                     If Val(mh.MensekiData(I, 7)) = 4 Then
+                        Pen1.Dispose()
                         Pen1 = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(0, 128, 0)))
                         Pen1.Width = 120
                         zz(1) = Int(Val(mh.MensekiData(I, 1)))
@@ -873,6 +885,7 @@ gya1:
             For I = 0 To mh.MensekiCount - 1
                 If Val(mh.MensekiData(I, 0)) = ページ数table Then
                     If Val(mh.MensekiData(I, 7)) = 1 Then
+                        Pen1.Dispose()
                         Pen1 = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 255)))
                         Pen1.Width = 120
                         zz(1) = Int(Val(mh.MensekiData(I, 1)))
@@ -892,6 +905,7 @@ gya1:
             For I = 0 To mh.KabetyoCount - 1
                 If Val(mh.KabetyoData(I, 0)) = ページ数table Then
                     If Val(mh.KabetyoData(I, 7)) = 2 Then
+                        Pen1.Dispose()
                         Pen1 = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(153, 51, 204)))
                         Pen1.Width = 120
                         zz(1) = Int(Val(mh.KabetyoData(I, 1)))
@@ -906,6 +920,7 @@ gya1:
             For I = 0 To mh.KabetyoCount - 1
                 If Val(mh.KabetyoData(I, 0)) = ページ数table Then
                     If Val(mh.KabetyoData(I, 7)) = 1 Then
+                        Pen1.Dispose()
                         Pen1 = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 255)))
                         Pen1.Width = 120
                         zz(1) = Int(Val(mh.KabetyoData(I, 1)))
@@ -920,10 +935,12 @@ gya1:
             ' Wall lengths are printed only when the checkbox is on and ページ数table is 1.
             If Check布基礎概算.Checked = True And ページ数table = 1 Then
 
+                B1.Dispose()
                 B1 = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0)))
                 ' The wall-length text is slightly larger than the label text: LogZoom 1 gives 500
                 ' against 400.
                 x = 1000 / (1 + LogZoom)
+                fn.Dispose()
                 If mh.InsatuFont = ml.Ό Then
                     fn = New Font(ml.kty, x, FontStyle.Regular)
                 Else
@@ -1010,6 +1027,14 @@ gya1:
 
 
         End If
+
+        Finally
+            Pen1.Dispose()
+            B1.Dispose()
+            Hb.Dispose()
+            fn.Dispose()
+            sf.Dispose()
+        End Try
 
     End Sub
 
