@@ -30,6 +30,7 @@ Partial Public Class maincad
 
     Private Sub main_bord_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles main_bord.MouseMove
 
+        If MoveGraphics IsNot Nothing Then MoveGraphics.Dispose()
         MoveGraphics = main_bord.CreateGraphics
 
         Dim viewW As Integer
@@ -393,6 +394,7 @@ Partial Public Class maincad
 
         ' ViewWidth and ViewHeight are overwritten below with plan-unit sizes, so after any
         ' MouseDown they no longer hold pixels.
+        If DownGraphics IsNot Nothing Then DownGraphics.Dispose()
         DownGraphics = main_bord.CreateGraphics
 
         ViewWidth = main_bord.Width
