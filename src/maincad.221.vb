@@ -655,7 +655,7 @@ Partial Public Class maincad
         If jb.KeyChar = vbCr Then
             If Text筋かい面Ｘ３.Visible = True Then
                 Text筋かい面Ｘ３.Focus()
-            ElseIf Text筋かい面Ｙ２.Visible = True Then
+            ElseIf Text筋かい面Ｘ２.Visible = True Then
                 Text筋かい面Ｘ２.Focus()
             Else
                 Text筋かい面Ｘ１.Focus()
