@@ -544,7 +544,7 @@ Label_Jump_8:
                 ' Compares with the total just written above, parsed back from its formatted text,
                 ' so strRateFormat rounding decides equality. This must stay after that write. The
                 ' N-value total is hidden when it equals the displayed total.
-                If Val(Me.Label壁仕倍率計.Text) = ix1 Then
+                If CSng(Val(Me.Label壁仕倍率計.Text)) = ix1 Then
                     Me.LabelＮ値倍率計.Text = ""
                 Else
                     Me.LabelＮ値倍率計.Text = Format(ix1, ml.strRateFormat)
