@@ -156,9 +156,13 @@ Partial Public Class maincad
         If Val(Text建物地震地域係数.Text) = 0 Then
             MessageBox.Show(ma.ml.nhm, ma.ml.ғ, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
             Text建物地震地域係数.Text = ma.ml.lwf
+            wa0 = Val(Text建物地震地域係数.Text)
+            wa1 = Val(Text建物地震地域係数性能.Text)
         ElseIf ma.mh.TaiSinTokyu >= 2 And Val(Text建物地震地域係数性能.Text) = 0 Then
             MessageBox.Show(ma.ml.nhn, ma.ml.ғ, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
             Text建物地震地域係数性能.Text = ma.ml.lwf
+            wa0 = Val(Text建物地震地域係数.Text)
+            wa1 = Val(Text建物地震地域係数性能.Text)
         Else
             ' iix is True only while the zone-factor boxes are rewritten from here.
             iix = True
