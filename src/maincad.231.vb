@@ -55,6 +55,10 @@ Partial Public Class maincad
         storyHeight = Val(Text簡易重量１階階高.Text)
         shortSide = Val(Text簡易重量１階短辺.Text)
         longSide = Val(Text簡易重量１階長辺.Text)
+        If shortSide * longSide = 0 Then
+            Text簡１外荷重.Text = ""
+            GoTo L0
+        End If
         ' Load per floor area equals unit weight times the solid share of the perimeter wall area,
         ' divided by the plan area. Example: 600, sides 6 and 8, height 2.8, 20% openings gives
         ' 784.
