@@ -127,8 +127,9 @@ Partial Public Class maincad
             '雪の屋根荷重是正
             If Radio枠組壁工法.Checked = True And Radio積雪有.Checked = True Then
                 ' This reads back the rounded label text, not the unrounded ratio. A label holding
-                ' "可" reads as 0.
+                ' "可" counts as 1.
                 ratio = Val(Label屋根面積割増係数.Text)
+                If Label屋根面積割増係数.Text = "可" Then ratio = 1
                 ' The snow load is rounded up to a whole number. For example, thickness 1, unit
                 ' load 20 and ratio 1.0 give 100*20*0.35 = 700.
                 valA = Fix(((Val(Text積雪厚.Text) * 100)) * Val(Text積雪単位荷重.Text) * 0.35 * ratio + 0.9)
@@ -150,8 +151,10 @@ Partial Public Class maincad
 
             If Check屋根面積割増補正.Checked = True Then
                 ratio = Val(Label屋根面積割増補正1.Text)
+                If Label屋根面積割増補正1.Text = "可" Then ratio = 1
             Else
                 ratio = Val(Label屋根面積割増係数.Text)
+                If Label屋根面積割増係数.Text = "可" Then ratio = 1
             End If
 
             ' A ratio of exactly 1 keeps the base load. Otherwise the load rounds up to the next
@@ -197,7 +200,7 @@ Partial Public Class maincad
             End If
 
             If Radio枠組壁工法.Checked = True And Radio積雪有.Checked = True Then
-                MessageBox.Show("雪対策をした場合は、架構方式ボタンを「軸組構法」\n積雪有りボタンを「半成」にしてください", "注意", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                MessageBox.Show("雪対策をした場合は、架構方式ボタンを「軸組構法」" & vbCrLf & "積雪有りボタンを「半成」にしてください", "注意", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 Label屋根積雪荷重2.Text = ""
             Else
                 If Radio軸組工法.Checked = True And Radio積雪有.Checked = True And ma.mh.TaiSinTokyu > 1 Then
@@ -252,7 +255,7 @@ Partial Public Class maincad
             Label柱負担外壁荷重１階.Text = ""
             Label柱負担外壁荷重２階.Text = ""
         Else
-            If Val(Text柱負担１階階高.Text) = 0 Then
+            If Val(Text柱負担１階階高.Text) = 0 Or (ma.mh.計算ツールChk = False And Val(Text柱負担１階床面積.Text) = 0) Then
                 Label柱負担外壁荷重１階.Text = ""
             Else
                 valA = Val(Text柱負担外壁荷重.Text)
@@ -271,7 +274,7 @@ Partial Public Class maincad
                 ' Fix(x/10+0.99)*10 rounds up to the next 10 unless the excess is under 0.1.
                 Label柱負担外壁荷重１階.Text = Fix((loadVal) / 10 + 0.99) * 10
             End If
-            If Val(Text柱負担２階階高.Text) = 0 Then
+            If Val(Text柱負担２階階高.Text) = 0 Or (ma.mh.計算ツールChk = False And Val(Text柱負担２階床面積.Text) = 0) Then
                 Label柱負担外壁荷重２階.Text = ""
             Else
                 valA = Val(Text柱負担外壁荷重.Text)
@@ -295,7 +298,7 @@ Partial Public Class maincad
             Label柱負担壁断熱荷重１階.Text = ""
             Label柱負担壁断熱荷重２階.Text = ""
         Else
-            If Val(Text柱負担１階階高.Text) = 0 Then
+            If Val(Text柱負担１階階高.Text) = 0 Or (ma.mh.計算ツールChk = False And Val(Text柱負担１階床面積.Text) = 0) Then
                 Label柱負担壁断熱荷重１階.Text = ""
             Else
                 valA = Val(Text柱負担壁断熱荷重.Text)
@@ -309,7 +312,7 @@ Partial Public Class maincad
                 End If
                 Label柱負担壁断熱荷重１階.Text = Fix((loadVal) / 10 + 0.99) * 10
             End If
-            If Val(Text柱負担２階階高.Text) = 0 Then
+            If Val(Text柱負担２階階高.Text) = 0 Or (ma.mh.計算ツールChk = False And Val(Text柱負担２階床面積.Text) = 0) Then
                 Label柱負担壁断熱荷重２階.Text = ""
             Else
                 valA = Val(Text柱負担壁断熱荷重.Text)
@@ -331,7 +334,7 @@ Partial Public Class maincad
             Label柱負担開口部荷重１階.Text = ""
             Label柱負担開口部荷重２階.Text = ""
         Else
-            If Val(Text柱負担１階階高.Text) = 0 Then
+            If Val(Text柱負担１階階高.Text) = 0 Or (ma.mh.計算ツールChk = False And Val(Text柱負担１階床面積.Text) = 0) Then
                 Label柱負担開口部荷重１階.Text = ""
             Else
                 valA = Val(Text柱負担開口部荷重.Text)
@@ -346,7 +349,7 @@ Partial Public Class maincad
                 End If
                 Label柱負担開口部荷重１階.Text = Fix((loadVal) / 10 + 0.99) * 10
             End If
-            If Val(Text柱負担２階階高.Text) = 0 Then
+            If Val(Text柱負担２階階高.Text) = 0 Or (ma.mh.計算ツールChk = False And Val(Text柱負担２階床面積.Text) = 0) Then
                 Label柱負担開口部荷重２階.Text = ""
             Else
                 valA = Val(Text柱負担開口部荷重.Text)
