@@ -109,8 +109,11 @@ Partial Public Class maincad
             '柱２階負担荷重
             '柱２階屋根
             If Val(Text柱負担屋根荷重.Text) = 0 Then
+            ElseIf Radio枠組壁工法.Checked = True And Radio積雪有.Checked = True Then
+                tempData = CSng(Val(Text柱負担屋根荷重.Text) + Val(Text柱負担太陽Ｐ荷重.Text) + Val(Text柱負担天井断熱荷重.Text) + Val(Label屋根積雪荷重2.Text))
+                Label柱負担柱２階屋根.Text = Format(Fix(tempData + 0.5) / 1000, ma.ml.lmt())
             Else
-                ' The column roof value in the one-storey case always leaves out snow.
+                ' The column roof value includes snow only for the frame-wall method with snow selected.
                 tempData = CSng(Val(Text柱負担屋根荷重.Text) + Val(Text柱負担太陽Ｐ荷重.Text) + Val(Text柱負担天井断熱荷重.Text))
                 Label柱負担柱２階屋根.Text = Format(Fix(tempData + 0.5) / 1000, ma.ml.lmt())
             End If
@@ -325,7 +328,7 @@ Partial Public Class maincad
 
     ''' <summary>
     ''' Pushes hand-edited wall quantities into the seismic values without recalculating. The
-    ''' one-storey path here does not apply the ground factor.
+    ''' one-storey path here applies the ground factor as the calculate button does.
     ''' </summary>
     Private Sub Button柱負担計算2修正_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button柱負担計算2修正.Click
 
@@ -338,7 +341,11 @@ Partial Public Class maincad
         If ma.mh.Kaidate = 0 Then
             If ma.mh.建物重量選択3Chk = 1 Then
                 ma.mh.Hoho12Kaberyo(0) = CSng(Val(Text柱負担１階壁量.Text))
-                Label地震１階.Text = ma.mh.Hoho12Kaberyo(0)
+                If ma.mh.WJibanBairitu = 1 Then
+                    Label地震１階.Text = ma.mh.Hoho12Kaberyo(0)
+                Else
+                    Label地震１階.Text = Fix(ma.mh.WJibanBairitu * ma.mh.Hoho12Kaberyo(0) + 0.9)
+                End If
             End If
 
         ElseIf ma.mh.Kaidate = 1 Then
