@@ -196,6 +196,10 @@ Partial Public Class maincad
         Else
             ' Kaidate values other than 0 and 1 leave every result cleared and compute nothing.
             If ma.mh.Kaidate = 1 Then '2階建ての場合
+                If Val(Label柱負担１径２階基準強度.Text) = 0 Then
+                    MessageBox.Show(ma.ml.neo, ma.ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                    Exit Sub
+                End If
                 If Val(Label柱負担柱１階支荷重.Text) = 0 Then
                 Else
                     Label柱負担１径１階外周.Text = Format(Val(Label柱負担柱１階支荷重.Text), ma.ml.lmt)
