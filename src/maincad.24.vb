@@ -2,11 +2,12 @@ Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' This one handler serves tab clicks and key events on two text boxes, so it runs again on
-    ''' every keystroke in those boxes. The branch taken depends only on the caption of the selected
-    ''' tab.
+    ''' This one handler is wired to tab clicks and key events on two text boxes, and it returns at
+    ''' once for the key events in those boxes. The branch taken depends only on the caption of the
+    ''' selected tab.
     ''' </summary>
     Private Sub Y(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.Click, Text筋かい面Ｙ３.KeyPress, Text筋かい面Ｘ３.KeyDown
+        If sender IsNot TabControl1 Then Exit Sub
         Dim roofWeight As Single = 0, compareWeight As Single = 0, otherWeight As Single = 0
         ' Printing is turned off on each entry. Only the detailed and simple weight branches turn
         ' it back on.
