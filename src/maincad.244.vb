@@ -65,6 +65,12 @@ Partial Public Class maincad
         Label柱負担２径２階WdAe3.Text = ""
         Label柱負担２径２階座屈3.Text = ""
         Label柱負担２径２階細長比3.Text = ""
+        Label柱負担２径１階小径1.Text = ""
+        Label柱負担２径１階小径2.Text = ""
+        Label柱負担２径１階小径3.Text = ""
+        Label柱負担２径２階小径1.Text = ""
+        Label柱負担２径２階小径2.Text = ""
+        Label柱負担２径２階小径3.Text = ""
 
         ' At least one grade needs a strength above zero. In two-storey mode, a grade on either
         ' storey is enough; a storey with no grade keeps blank results.
@@ -113,7 +119,7 @@ Partial Public Class maincad
                 Label柱負担２径１階小径2.BackColor = System.Drawing.Color.FromKnownColor(Drawing.KnownColor.Window)
                 Label柱負担２径１階小径3.BackColor = System.Drawing.Color.FromKnownColor(Drawing.KnownColor.Window)
 
-                P85 = Val(Label柱負担柱１階支荷重.Text)
+                P85 = Val(Label柱負担１階支荷重.Text)
                 ' Read after the Format above, so any rounding it applies is included.
                 P20 = Val(Text詳細柱負担負担面積.Text)
                 ' Used as is here. Manual mode multiplies its span input by 1000 before the same
