@@ -204,7 +204,7 @@ Partial Public Class maincad
             Label簡易重量外壁荷重１階.Text = ""
             Label簡易重量外壁荷重２階.Text = ""
         Else
-            If Val(Text簡易重量１階階高.Text) = 0 Then
+            If Val(Text簡易重量１階階高.Text) = 0 Or (Not ma.mh.簡易計算ツールChk And Val(Text簡易重量１階床面積.Text) = 0) Then
                 Label簡易重量外壁荷重１階.Text = ""
             Else
                 inputValue = CSng(Val(Text簡易重量外壁荷重.Text))
@@ -224,7 +224,7 @@ Partial Public Class maincad
                 ' 790.
                 Label簡易重量外壁荷重１階.Text = CStr(Fix(loadValue / 10 + 0.99) * 10)
             End If
-            If Val(Text簡易重量２階階高.Text) = 0 Then
+            If Val(Text簡易重量２階階高.Text) = 0 Or (Not ma.mh.簡易計算ツールChk And Val(Text簡易重量２階床面積.Text) = 0) Then
                 Label簡易重量外壁荷重２階.Text = ""
             Else
                 inputValue = CSng(Val(Text簡易重量外壁荷重.Text))
@@ -249,7 +249,7 @@ Partial Public Class maincad
             Label簡易重量壁断熱荷重１階.Text = ""
             Label簡易重量壁断熱荷重２階.Text = ""
         Else
-            If Val(Text簡易重量１階階高.Text) = 0 Then
+            If Val(Text簡易重量１階階高.Text) = 0 Or (Not ma.mh.簡易計算ツールChk And Val(Text簡易重量１階床面積.Text) = 0) Then
                 Label簡易重量壁断熱荷重１階.Text = ""
             Else
                 inputValue = CSng(Val(Text簡易重量壁断熱荷重.Text))
@@ -264,7 +264,7 @@ Partial Public Class maincad
                 End If
                 Label簡易重量壁断熱荷重１階.Text = CStr(Fix(loadValue / 10 + 0.99) * 10)
             End If
-            If Val(Text簡易重量２階階高.Text) = 0 Then
+            If Val(Text簡易重量２階階高.Text) = 0 Or (Not ma.mh.簡易計算ツールChk And Val(Text簡易重量２階床面積.Text) = 0) Then
                 Label簡易重量壁断熱荷重２階.Text = ""
             Else
                 inputValue = CSng(Val(Text簡易重量壁断熱荷重.Text))
@@ -287,7 +287,7 @@ Partial Public Class maincad
             Label簡易重量開口部荷重１階.Text = ""
             Label簡易重量開口部荷重２階.Text = ""
         Else
-            If Val(Text簡易重量１階階高.Text) = 0 Then
+            If Val(Text簡易重量１階階高.Text) = 0 Or (Not ma.mh.簡易計算ツールChk And Val(Text簡易重量１階床面積.Text) = 0) Then
                 Label簡易重量開口部荷重１階.Text = ""
             Else
                 inputValue = CSng(Val(Text簡易重量開口部荷重.Text))
@@ -303,7 +303,7 @@ Partial Public Class maincad
                 End If
                 Label簡易重量開口部荷重１階.Text = CStr(Fix(loadValue / 10 + 0.99) * 10)
             End If
-            If Val(Text簡易重量２階階高.Text) = 0 Then
+            If Val(Text簡易重量２階階高.Text) = 0 Or (Not ma.mh.簡易計算ツールChk And Val(Text簡易重量２階床面積.Text) = 0) Then
                 Label簡易重量開口部荷重２階.Text = ""
             Else
                 inputValue = CSng(Val(Text簡易重量開口部荷重.Text))
