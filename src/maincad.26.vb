@@ -4,13 +4,13 @@ Partial Public Class maincad
 
     ''' <summary>
     ''' Runs once for each storey radio whose Checked state changes, so a switch normally raises it
-    ''' twice. It also runs on every key press in Text内壁面積2. sender is never consulted: the branch
+    ''' twice. sender is never consulted: the branch
     ''' is chosen from which radio is checked at the time, so every step must give the same result
     ''' when repeated. With Radio３階建 checked neither layout branch runs; only the shared resets and
     ''' the grade lock at the end apply.
     ''' </summary>
     Private Sub Radio階建_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio３階建.CheckedChanged, Radio２階建.CheckedChanged, Radio平家建.CheckedChanged
-        ' Set on every run, key presses included.
+        ' Set on every run.
         ma.mh.GaiyoSetteiCHK = True
         ' Enabled for every storey count. For three storeys, the grade radios inside are disabled
         ' separately further down.
@@ -36,7 +36,7 @@ Partial Public Class maincad
 
 
         ' All ground-bearing inputs and results are wiped on every run. Values typed before a
-        ' storey change, or before a key press in Text内壁面積2, are lost.
+        ' storey change are lost.
         Me.Text地耐力重量0.Text = "" : Me.Text地耐力重量1.Text = "" : Me.Text地耐力重量2.Text = ""
         Me.Text地耐力重量3.Text = "" : Me.Text地耐力床面1.Text = "" : Me.Text地耐力床面2.Text = ""
         Me.Text地耐力床面3.Text = "" : Me.Text地耐力平家.Text = "" : Me.Text地耐力その他.Text = ""
