@@ -109,7 +109,7 @@ Partial Public Class maincad
                      MessageBoxIcon.Question, _
                      MessageBoxDefaultButton.Button1) <> _
                      Windows.Forms.DialogResult.Yes Then Exit Sub
-        ElseIf (mh.Kaidate = 1 And Val(Text階高１階.Text) > 3500) Or Val(Text階高２階.Text) > 3500 Then
+        ElseIf mh.Kaidate = 1 And (Val(Text階高１階.Text) > 3500 Or Val(Text階高２階.Text) > 3500) Then
             If MessageBox.Show(ml.qhz_, ml.ue49, _
                    MessageBoxButtons.YesNo, _
                    MessageBoxIcon.Question, _
@@ -307,12 +307,6 @@ j1:
                         End If
                     End If
 
-                    ' Only walls whose own height replaced the storey height are counted here.
-                    ' The count is taken before the total check below can still skip the wall.
-                    If sentaku = "NO" Then
-                        If Val(mh.CadData(ii, 5)) > 3.2 Then hikikaeCnt += 1
-                    End If
-
                     ' sujikai2 keeps the unreduced value for the KabeYoso total, and
                     ' motoBairitu keeps it for the table.
                     sujikai2 = sujikai
@@ -329,6 +323,12 @@ j1:
                         goukei = goukei - sujikai
                     Else
                         GoTo j9
+                    End If
+
+                    ' Only walls whose own height replaced the storey height are counted here.
+                    ' The count is taken after the total check above has passed.
+                    If sentaku = "NO" Then
+                        If Val(mh.CadData(ii, 5)) > 3.2 Then hikikaeCnt += 1
                     End If
 
                     ' The bracing multiplier is scaled by the ratio and truncated to one
@@ -988,10 +988,6 @@ j2:
                         End If
                     End If
 
-                    If sentaku = "NO" Then
-                        If Val(mh.CadData(ii, 5)) > 3.2 Then hikikaeCnt += 1
-                    End If
-
                     motoBairitu = sujikai
 
                     ' Unlike the KabeYoso branch, a zero total with a positive bracing value
@@ -1004,6 +1000,10 @@ j2:
                         If Not (goukei = 0 And sujikai > 0) Then
                             GoTo j9
                         End If
+                    End If
+
+                    If sentaku = "NO" Then
+                        If Val(mh.CadData(ii, 5)) > 3.2 Then hikikaeCnt += 1
                     End If
 
                     sujikai = Fix((sujikai * teigenRitu * 10 + 0.01)) / 10
