@@ -132,6 +132,7 @@ Partial Public Class maincad
                         CtmCount2 += 1
                     Else
                         jurouK = Val(mh.KabeYoso(MachiCount, 6))
+                        jurouK2 = 0
 
                         ' Column 8 is chosen first when the special-wall flag is set, it is above
                         ' 5 and column 9 is 0. Otherwise column 13 is used when column 9 is 1 and
@@ -180,6 +181,7 @@ Partial Public Class maincad
 line1:
                         ' Ks starts from the label's own value in column 9 and not from KabeYoso.
                         Ks = Val(mh.CadData(Ichi, 9))
+                        Ksugosa = 0
 
                         ' Only the matched entry is checked. kgr in it skips the label. The first
                         ' of kgs, kgt, kgu or kgv found sets the deduction, and the kgm amounts
@@ -364,7 +366,6 @@ line1:
                                 mh.KabeTeigen1(mh.KabeTeigen1Count, 6) = mh.SumSyahen / 1000
                             End If
                             mh.KabeTeigen1(mh.KabeTeigen1Count, 5) = yicho
-                            mh.KabeTeigen1(mh.KabeTeigen1Count, 6) = mh.SumSyahen / 1000
                             mh.KabeTeigen1(mh.KabeTeigen1Count, 7) = Miji / 1000
                             mh.KabeTeigen1(mh.KabeTeigen1Count, 8) = Tempchi
                             mh.KabeTeigen1(mh.KabeTeigen1Count, 9) = tempichiTY
@@ -818,6 +819,7 @@ line1:
                     GoTo Jump1
 line2:
                     Ks = Val(mh.CadData(Ichi, 9))
+                    Ksugosa = 0
 
                     If InStr(yosou, ml.kgq, vbBinaryCompare) > 0 Then
                         If InStr(yosou, ml.kgr, vbBinaryCompare) > 0 Then
