@@ -610,11 +610,11 @@ Partial Public Class maincad
             ' The depth group is enabled before a depth is checked. Otherwise the depth handler
             ' would exit early and skip SaisinSekisetu and Sekisetubaiseki.
             Group耐震最深積雪.Enabled = True
-            ' Only the values 1, 1.5 and 2 map to a radio. Any other SekisetuHukasa leaves no
+            ' Only the values 1, 1.5 and 2 map to a radio. Any other WSekisetuHukasa leaves no
             ' depth checked.
-            If ma.mh.SekisetuHukasa = 1 Then Radio積雪10.Checked = True
-            If ma.mh.SekisetuHukasa = 1.5 Then Radio積雪15.Checked = True
-            If ma.mh.SekisetuHukasa = 2 Then Radio積雪20.Checked = True
+            If ma.mh.WSekisetuHukasa = 1 Then Radio積雪10.Checked = True
+            If ma.mh.WSekisetuHukasa = 1.5 Then Radio積雪15.Checked = True
+            If ma.mh.WSekisetuHukasa = 2 Then Radio積雪20.Checked = True
             If Radio積雪10.Checked = True Then Radio積雪10.BackColor = Color.FromArgb(192, 255, 255)
             If Radio積雪15.Checked = True Then Radio積雪15.BackColor = Color.FromArgb(192, 255, 255)
             If Radio積雪20.Checked = True Then Radio積雪20.BackColor = Color.FromArgb(192, 255, 255)
