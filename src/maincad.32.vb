@@ -192,7 +192,7 @@ pipi5:
             ElseIf mh.KeisanHoho = 12 Then
                 If mh.建物重量選択3Chk = 1 Then
                     If Val(Label柱負担１階壁量2.Text) <= 0 Then
-                        If Val(Label柱負担床面積比) < 1 Then
+                        If Val(Label柱負担床面積比.Text) < 1 Then
                             MessageBox.Show(ml.pbp, ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                         End If
                         GoTo pipi6
