@@ -259,7 +259,7 @@ Partial Public Class maincad
                                 End If
 
 
-                                jiz = Val(LabelＮ値倍率計.Text)
+                                jiz = Val(mh.KabeYoso(mh.CadData(i, 15) - 1, 13))
 
                                 ' The same reduction is applied to the N-value total, but only
                                 ' when that total exceeds 5 and the ratio is below 1.
