@@ -112,6 +112,7 @@ Partial Public Class maincad
 J1:
                 End If
             Next
+            If ymin > ymax Then Continue For
 
             ' x1 and x2 hold column 2 and 4 values, and ymin and ymax hold column 1 and 3 values,
             ' so they go to TakakuY and TakakuX. Point 5 repeats point 1 so that each edge uchi
@@ -132,7 +133,7 @@ J1:
             ' Coordinates are in millimetres, so 910 × 3640 = 3,312,400 mm², and dividing by
             ' 1,000,000 gives 3.3124 m².
             menseki = (x2 - x1) * (ymax - ymin) / 1000000
-            menseki = Fix(Math.Round(menseki) * 100) / 100
+            menseki = Fix(Math.Round(menseki * 100)) / 100
 
             ' YukaKukakuCount is shared by all four passes and is written to column 9 of each of
             ' the four edges, so they can be grouped into one section.
@@ -228,6 +229,7 @@ kai1:
 J11:
                 End If
             Next
+            If ymin > ymax Then Continue For
 
             mh.TakakuX(1) = ymin
             mh.TakakuY(1) = x2
@@ -243,7 +245,7 @@ J11:
 
             menseki = 0
             menseki = (x2 - x1) * (ymax - ymin) / 1000000
-            menseki = Fix(Math.Round(menseki) * 100) / 100
+            menseki = Fix(Math.Round(menseki * 100)) / 100
 
             mh.YukaKukakuCount += 1
             Mcnt += 1
@@ -328,6 +330,7 @@ rira:
 J2:
                 End If
             Next
+            If ymin > ymax Then Continue For
 
             ' y1 and y2 go to TakakuX, and ymin and ymax go to TakakuY, matching columns 1 and 2
             ' of the records written below. Point 5 closes the rectangle.
@@ -345,7 +348,7 @@ J2:
 
             menseki = 0
             menseki = (y2 - y1) * (ymax - ymin) / 1000000
-            menseki = Fix(Math.Round(menseki) * 100) / 100
+            menseki = Fix(Math.Round(menseki * 100)) / 100
 
             mh.YukaKukakuCount += 1
             Mcnt += 1
@@ -426,6 +429,7 @@ kai2:
 J12:
                 End If
             Next
+            If ymin > ymax Then Continue For
 
             mh.TakakuX(1) = y1
             mh.TakakuY(1) = ymin
@@ -441,7 +445,7 @@ J12:
 
             menseki = 0
             menseki = (y2 - y1) * (ymax - ymin) / 1000000
-            menseki = Fix(Math.Round(menseki) * 100) / 100
+            menseki = Fix(Math.Round(menseki * 100)) / 100
 
             mh.YukaKukakuCount += 1
             Mcnt += 1
