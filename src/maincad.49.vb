@@ -516,6 +516,9 @@ Partial Public Class maincad
         iny.DrawString(moji, mojifonto, Brushes.Red, OzTextX, OzTextY)
 
         iny.ScaleTransform(1.0!, -1.0!)
+        sf.Dispose()
+        mojifonto.Dispose()
+        kakomiPen.Dispose()
         ' Same Sankozu as the wall layout check but a different SetugoKekkaHyoji, so the reference
         ' window is opened in a second mode.
         SetugoKekkaHyoji = 2
