@@ -748,13 +748,13 @@ Partial Public Class maincad
 						If mh.TyokuPochMenseki(1) <> jh(1) Then Numeric１階ポーチ.BackColor = Color.FromArgb(192, 255, 255)
 						If mh.TyokuSinseiMenseki(1) <> ji(1) Then Numeric１階申請床.BackColor = Color.FromArgb(192, 255, 255)
 					End If
-					' If the correction is zero, the jump also skips both TyokuYukaMenseki(1)
-					' assignments, so TyokuYukaMenseki(1) keeps whatever value it held before this
-					' refresh.
+					' If the correction is zero, the floor total is set before the jump, which skips
+					' both later TyokuYukaMenseki(1) assignments.
 					If mh.YukamensekiKoryoChk Then
 						If jd(1) > 0 Then
 						Else
 							Numeric１階考無置換床.Enabled = False
+							mh.TyokuYukaMenseki(1) = mh.TyokuSinseiMenseki(1) + mh.TyokuBalMenseki(1) + mh.TyokuKoyaMenseki(1) + mh.TyokuOHMenseki(1) + mh.TyokuPochMenseki(1)
 							GoTo JumpA9
 						End If
 
@@ -765,12 +765,12 @@ Partial Public Class maincad
 						If mh.TyokuYukaMensekiChk = False Then
 							mh.TyokuKoryoHoseiMenseki(1) = jd(1)
 						End If
+						Numeric１階考無置換床.BackColor = Color.White
+						LabelＤＦ１階考無置換床.BackColor = Color.FromArgb(255, 255, 192)
+
 						If mh.TyokuKoryoHoseiMenseki(1) <> jd(1) Then
 							Numeric１階考無置換床.BackColor = Color.FromArgb(192, 255, 255)
 						End If
-
-						Numeric１階考無置換床.BackColor = Color.White
-						LabelＤＦ１階考無置換床.BackColor = Color.FromArgb(255, 255, 192)
 
 						Numeric１階考無置換床.Value = mh.TyokuKoryoHoseiMenseki(1)
 						LabelＤＦ１階考無置換床.Text = VB.Format(mh.SumKoryoHoseiMenseki(1), ml.neh)
@@ -931,6 +931,7 @@ JumpA9:
 					Numeric２階小屋裏.Maximum = jf(2) + 0.04
 					Numeric２階吹抜.Maximum = jc(2) + 0.04
 					Numeric２階考無床.Maximum = je(2) + 0.04
+					Numeric２階申請床.Maximum = ji(2) + 0.04
 					Label２階床面積.Text = VB.Format(mh.TyokuYukaMenseki(2), ml.kfa)
 					Numeric２階小屋裏.Value = mh.TyokuKoyaMenseki(2)
 					Numeric２階吹抜.Value = mh.TyokuHukiMenseki(2)
