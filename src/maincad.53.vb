@@ -240,6 +240,12 @@ Partial Public Class maincad
         If ma.mh.Kaidate = 1 Then 'かつ平屋建て
             GoTo iVset
         End If
+        If ma.mh.TyokuKoryoHoseiMenseki(２) > Fix(ma.mh.SumKoryoHoseiMenseki(２) * 100) / 100 - 0.001 And ma.mh.TyokuKoryoHoseiMenseki(２) < Fix(ma.mh.SumKoryoHoseiMenseki(２) * 100) / 100 + 0.001 Then '小数点第３位四捨五入誤差
+        Else
+            CheckＤＦ床面積.Checked = True
+            ma.mh.TyokuYukaMensekiChk = True
+            GoTo iVend
+        End If
 iVset:
         CheckＤＦ床面積.Checked = False
         ma.mh.TyokuYukaMensekiChk = False
