@@ -71,11 +71,11 @@ Partial Public Class maincad
 
             Application.DoEvents()
 
-            Panel入力状態.Enabled = False
-            GroupBox1.Enabled = False
-            GroupBox2.Enabled = False
-            ToolStrip1.Enabled = False
-            main_bord.Enabled = False
+            Panel入力状態.Enabled = True
+            GroupBox1.Enabled = True
+            GroupBox2.Enabled = True
+            ToolStrip1.Enabled = True
+            main_bord.Enabled = True
             HeikoHukusyaChk = False
 
             RadioButton選択.Checked = True
