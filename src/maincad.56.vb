@@ -121,6 +121,7 @@ Partial Public Class maincad
             End If
 
 ZKANARAZUarimasu:
+            If 一般バックデータ表示ToolStripMenuItem.Checked = True Then GoTo ippanZ
 
 
             For I = 1 To SENCOUNT
@@ -141,9 +142,9 @@ ZKANARAZUarimasu:
             inq = True
 
 
-            ' imq and imr now hold the snapped background point, so ippanZ searches around that
-            ' point rather than the raw click. SENCOUNT is not reset, so these candidates stay in
-            ' XYZ with their distances from the original click and compete again at ZKANARAZU.
+            ' With general background display on, ippanZ was already entered before this snap, so
+            ' the background candidates stay in XYZ with their distances from the original click
+            ' and compete at ZKANARAZU.
             If 一般バックデータ表示ToolStripMenuItem.Checked = True Then
                 GoTo ippanZ
             Else
@@ -239,6 +240,7 @@ ZKANARAZUarimasu:
 
 
 ZKANARAZUarimasu2:
+            If 一般バックデータ表示ToolStripMenuItem.Checked = True Then GoTo ippanZ
 
 
             For I = 1 To SENCOUNT
@@ -329,6 +331,7 @@ ZKANARAZUarimasu2:
 
 
 ZKANARAZUarimasu3:
+            If 一般バックデータ表示ToolStripMenuItem.Checked = True Then GoTo ippanZ
 
 
             For I = 1 To SENCOUNT
@@ -368,9 +371,9 @@ PROC2:
 
 ippanZ:
 
-        ' With no lines, the sub returns without a beep and without searching the area,
-        ' wall-table, division or imz data. Any snap made in the background phase is kept.
-        If mh.LineCount = 0 Then Exit Sub
+        ' With no lines, the line search is skipped and the area, wall-table, division and imz
+        ' data are still searched.
+        If mh.LineCount = 0 Then GoTo LINEEND
         For I = 1 To mh.LineCount
             ' When 補助線表示 is off, type-1 rows are skipped for both endpoints.
             If 補助線表示ToolStripMenuItem.Checked = False And mh.CadData(I, 0) = 1 Then
@@ -741,6 +744,7 @@ JJJNEXT:
         Next
 
 
+LINEEND:
         If mh.WorkSentakuSyile = 12 Then
             ' Any nonzero count counts as True here. This data is zero-based, unlike CadData,
             ' which is read from row 1.
