@@ -63,7 +63,7 @@ Partial Public Class maincad
 
                     For j = 1 To ctd - i
                         If mh.CadData(i + j, 0) = 1 Or mh.CadData(i + j, 8) = 1 _
-                        Or ((mh.CadData(i + j, 0) = 2 Or mh.CadData(i + j, 0) = 5) _
+                        Or ((mh.CadData(i + j, 0) = 2 Or mh.CadData(i + j, 0) = 5 Or mh.CadData(i + j, 0) = 500) _
                         And (mh.CadData(i + j, 8) = 1 Or mh.CadData(i + j, 8) = 2)) Then
                             If 補助線表示ToolStripMenuItem.Checked = False And mh.CadData(i + j, 0) = 1 Then
                             Else
