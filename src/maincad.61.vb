@@ -24,6 +24,7 @@ Partial Public Class maincad
                     imz(1, s1) = ma.mh.CadData(imv, s1)
                     ma.mh.CadData(imv, s1) = 0
                 Next
+                ina = 1
             ElseIf ma.mh.WorkSentakuSyile = 8 Then
                 If ma.mh.CadData(imv, 0) = 14 Then
                     ink = 0
