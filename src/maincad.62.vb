@@ -210,12 +210,15 @@ check1:
                 ' WorkStyle 1 fills the zone white on iny, 6 highlights it on iny, and 4 and 5
                 ' highlight it on ioc.
                 If ma.mh.WorkStyle = 1 Then
+                    bt1.Dispose()
                     bt1 = New System.Drawing.SolidBrush(System.Drawing.Color.White) '白
 
                     iny.FillRectangle(bt1, nullname)
                 ElseIf ma.mh.WorkStyle = 6 Then
+                    bt1.Dispose()
                     bt1 = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 204, 255))) '色指定
                     iny.FillRectangle(bt1, nullname)
+                    mojipen.Dispose()
                     mojipen = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255))) '円の色
                     iny.DrawRectangle(mojipen, nullname)
 
@@ -226,6 +229,7 @@ check1:
                         ' uses it.
                         iny.ScaleTransform(1.0!, -1.0!) 'y軸反転
 
+                        bt1.Dispose()
                         bt1 = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
                         ' The 3000 width limit makes longer labels wrap, which changes the
                         ' measured height used for centring.
@@ -243,6 +247,7 @@ check1:
                     ElseIf ma.mh.WorkSentakuSyile = 6 Then  '改訂済みの文字
                         iny.ScaleTransform(1.0!, -1.0!)
 
+                        bt1.Dispose()
                         bt1 = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
                         ' A column-15 value of 1 replaces the label with ouw(). Otherwise oux() is
                         ' put in front of the formatted value.
@@ -261,10 +266,12 @@ check1:
                         iny.ScaleTransform(1.0!, -1.0!)
                     End If
                 ElseIf (ma.mh.WorkStyle = 4) Or (ma.mh.WorkStyle = 5) Then
+                    bt1.Dispose()
                     bt1 = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 204, 255))) '色指定
 
                     ioc.FillRectangle(bt1, nullname)
 
+                    mojipen.Dispose()
                     mojipen = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255))) '円の色
 
                     ioc.DrawRectangle(mojipen, nullname)
@@ -272,6 +279,7 @@ check1:
                     If ma.mh.WorkSentakuSyile = 0 Then
                         ioc.ScaleTransform(1.0!, -1.0!) 'y軸反転
 
+                        bt1.Dispose()
                         bt1 = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
                         stritemsize = ioc.MeasureString(ipi, fonts1, 3000, strFormat)
 
@@ -285,6 +293,7 @@ check1:
                     ElseIf ma.mh.WorkSentakuSyile = 6 Then
                         ioc.ScaleTransform(1.0!, -1.0!)
 
+                        bt1.Dispose()
                         bt1 = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
                         If kjhwk = 1 Then
                             ipi = ma.ml.ouw()
@@ -314,8 +323,16 @@ check0:
         ma.mh.SentakuKaku4Count = 0
         ina = 0
 
+        fonts1.Dispose()
+        strFormat.Dispose()
+        mojipen.Dispose()
+        bt1.Dispose()
         Return
 Label1:
+        fonts1.Dispose()
+        strFormat.Dispose()
+        mojipen.Dispose()
+        bt1.Dispose()
         Return
     End Sub
 End Class
