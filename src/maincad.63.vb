@@ -168,6 +168,9 @@ Partial Public Class maincad
                             End If
                             ' At most two crossings are stored, because reaching two always leaves
                             ' this triangle. hx and hy therefore need only two slots.
+                            ' Two edges meeting at a vertex on the click line give the same
+                            ' crossing, which is counted once.
+                            If kosuu = 1 And ios(4) = hx(0) And iot(4) = hy(0) Then GoTo jik
                             hx(kosuu) = ios(4)
                             hy(kosuu) = iot(4)
                             kosuu = kosuu + 1
