@@ -339,8 +339,8 @@ a:
 
                                                 '選択された時は、選択部屋の色と透過度にして予告を行う
                                                 If mh.WorkStyle = 4 Or mh.WorkStyle = 5 Or mh.WorkStyle = 6 Then
-                                                    myPen = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
-                                                    myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 204, 255))) '色
+                                                    myPen.Dispose() : myPen = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
+                                                    myBrush.Dispose() : myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 204, 255))) '色
                                                     iny.FillPolygon(myBrush, MousePoly, System.Drawing.Drawing2D.FillMode.Winding)
                                                     iny.DrawPolygon(myPen, MousePoly)
 
@@ -353,7 +353,7 @@ a:
                                                     ' The second ScaleTransform(1, -1) cancels this one,
                                                     ' since two -1 scales multiply to 1.
                                                     iny.ScaleTransform(1, -1)
-                                                    myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))  '文字色
+                                                    myBrush.Dispose() : myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))  '文字色
 
                                                     sizeF = ioc.MeasureString(mh.Situmei, myFont, 3000, sf)
                                                     ' The label is centred on the midpoint of corners 0
@@ -377,17 +377,17 @@ a:
                                                         ' what it already held.
                                                         If mh.WorkSentakuSyile = 0 Then
                                                             If mh.YukaZokuSei = 1 Then
-                                                                myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(215, 215, 255))) '部屋色
+                                                                myBrush.Dispose() : myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(215, 215, 255))) '部屋色
                                                             ElseIf mh.YukaZokuSei = 2 Then
-                                                                myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(235, 235, 235))) '部屋色　
+                                                                myBrush.Dispose() : myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(235, 235, 235))) '部屋色　
                                                             Else
-                                                                myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(245, 255, 255))) '部屋色
+                                                                myBrush.Dispose() : myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(245, 255, 255))) '部屋色
                                                             End If
                                                         End If
                                                         iny.FillPolygon(myBrush, MousePoly, System.Drawing.Drawing2D.FillMode.Winding)
                                                     End If
 
-                                                    myPen = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
+                                                    myPen.Dispose() : myPen = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                                                     iny.DrawPolygon(myPen, MousePoly)
 
 
@@ -395,7 +395,7 @@ a:
                                                     If mh.SitumeiHyoji = 1 Then GoTo next2  '部屋名を表示しない時（pp = 0:1を表示する時)
                                                     If ipi = ml.kfb() Then GoTo next2
                                                     iny.ScaleTransform(1, -1)
-                                                    myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))  '部屋名称文字色
+                                                    myBrush.Dispose() : myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))  '部屋名称文字色
                                                     sizeF = iny.MeasureString(mh.Situmei, myFont, 3000, sf)
                                                     x = (PX(0) + PX(2)) / 2 - sizeF.Width / 2
                                                     y = -((PY(0) + PY(2)) / 2) - sizeF.Height / 2
@@ -419,8 +419,8 @@ a:
 
                                                 '選択された時は、選択部屋の色と透過度にして予告を行う
                                                 If mh.WorkStyle = 4 Or mh.WorkStyle = 5 Or mh.WorkStyle = 6 Then
-                                                    myPen = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
-                                                    myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 204, 255))) '色
+                                                    myPen.Dispose() : myPen = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
+                                                    myBrush.Dispose() : myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 204, 255))) '色
                                                     iny.FillPolygon(myBrush, MousePoly, System.Drawing.Drawing2D.FillMode.Winding)
                                                     iny.DrawPolygon(myPen, MousePoly)
                                                 Else
@@ -431,17 +431,17 @@ a:
                                                     If 床入力時塗床表示ToolStripMenuItem.Checked = True Then
                                                         If mh.WorkSentakuSyile = 0 Then
                                                             If mh.YukaZokuSei = 1 Then
-                                                                myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(215, 215, 255))) '部屋色
+                                                                myBrush.Dispose() : myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(215, 215, 255))) '部屋色
                                                             ElseIf mh.YukaZokuSei = 2 Then
-                                                                myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(235, 235, 235))) '部屋色　
+                                                                myBrush.Dispose() : myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(235, 235, 235))) '部屋色　
                                                             Else
-                                                                myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(245, 255, 255))) '部屋色
+                                                                myBrush.Dispose() : myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(245, 255, 255))) '部屋色
                                                             End If
                                                         End If
                                                         iny.FillPolygon(myBrush, MousePoly, System.Drawing.Drawing2D.FillMode.Winding)
                                                     End If
 
-                                                    myPen = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
+                                                    myPen.Dispose() : myPen = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                                                     iny.DrawPolygon(myPen, MousePoly)
 
 
@@ -449,7 +449,7 @@ a:
                                                 ' Unlike kinds 2 and 21, the ceiling label is drawn
                                                 ' whatever 部屋名表示 and SitumeiHyoji say.
                                                 iny.ScaleTransform(1, -1)
-                                                myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))  '部屋名称文字色
+                                                myBrush.Dispose() : myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))  '部屋名称文字色
                                                 ' mh.Situmei itself is overwritten: class 1 replaces
                                                 ' it and other classes get a prefix. After this call
                                                 ' it holds the shown text rather than the formatted
@@ -477,8 +477,8 @@ a:
 
                                                 '選択された時は、選択部屋の色と透過度にして予告を行う
                                                 If mh.WorkStyle = 4 Or mh.WorkStyle = 5 Or mh.WorkStyle = 6 Then
-                                                    myPen = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
-                                                    myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 204, 255))) '色
+                                                    myPen.Dispose() : myPen = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
+                                                    myBrush.Dispose() : myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 204, 255))) '色
                                                     iny.FillPolygon(myBrush, MousePoly, System.Drawing.Drawing2D.FillMode.Winding)
                                                     iny.DrawPolygon(myPen, MousePoly)
                                                 Else
@@ -488,17 +488,17 @@ a:
                                                     If 床入力時塗床表示ToolStripMenuItem.Checked = True Then
                                                         If mh.WorkSentakuSyile = 0 Then
                                                             If mh.YukaZokuSei = 1 Then
-                                                                myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(215, 215, 255))) '部屋色
+                                                                myBrush.Dispose() : myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(215, 215, 255))) '部屋色
                                                             ElseIf mh.YukaZokuSei = 2 Then
-                                                                myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(235, 235, 235))) '部屋色　
+                                                                myBrush.Dispose() : myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(235, 235, 235))) '部屋色　
                                                             Else
-                                                                myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(245, 255, 255))) '部屋色
+                                                                myBrush.Dispose() : myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(245, 255, 255))) '部屋色
                                                             End If
                                                         End If
                                                         iny.FillPolygon(myBrush, MousePoly, System.Drawing.Drawing2D.FillMode.Winding)
                                                     End If
 
-                                                    myPen = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
+                                                    myPen.Dispose() : myPen = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                                                     iny.DrawPolygon(myPen, MousePoly)
                                                 End If
 
@@ -510,7 +510,7 @@ a:
                                                 If mh.Situmei = ml.Γ() Or mh.Situmei = ml.ҹ() Then
 
                                                     iny.ScaleTransform(1, -1)
-                                                    myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))  '文字色
+                                                    myBrush.Dispose() : myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))  '文字色
                                                     mh.Situmei = ml.ҹ()
 
                                                     sizeF = iny.MeasureString(mh.Situmei, myFont, 3000, sf)
@@ -543,6 +543,10 @@ ennext1:
         mh.SentakuKaku4Count = 0
         ina = 0
 ennext:
+        myFont.Dispose()
+        sf.Dispose()
+        myPen.Dispose()
+        myBrush.Dispose()
     End Sub
 
 End Class
