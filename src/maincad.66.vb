@@ -127,19 +127,19 @@ Partial Public Class maincad
 
                             ' On a vertical edge x is fixed, so only the y range is checked.
                             If ios(k) = ios(k + 1) Then
-                                ' An edge listed in ascending order includes both of its end
-                                ' points. An edge listed in descending order excludes both. A
-                                ' crossing exactly at a shared vertex is therefore counted once,
-                                ' by the ascending edge.
-                                If (iot(k) <= iot(k + 1) And iot(k) <= iot(30) And iot(30) <= iot(k + 1)) _
-                                    OrElse (iot(k) > iot(k + 1) And iot(k) > iot(30) And iot(30) > iot(k + 1)) Then
+                                ' Each edge includes its lower end point and excludes its upper
+                                ' one, so a crossing exactly at a shared vertex is counted once
+                                ' where the outline passes through it, and an even number of
+                                ' times at a peak or a dip.
+                                If (iot(k) <= iot(k + 1) And iot(k) <= iot(30) And iot(30) < iot(k + 1)) _
+                                    OrElse (iot(k) > iot(k + 1) And iot(k) > iot(30) And iot(30) >= iot(k + 1)) Then
                                 Else
                                     GoTo loop1
                                 End If
                             ElseIf ((ios(k) <= ios(k + 1) And ios(k) <= ios(30) And ios(30) <= ios(k + 1)) _
-                                OrElse (ios(k) > ios(k + 1) And ios(k) > ios(30) And ios(30) > ios(k + 1))) _
-                                AndAlso ((iot(k) <= iot(k + 1) And iot(k) <= iot(30) And iot(30) <= iot(k + 1)) _
-                                OrElse (iot(k) > iot(k + 1) And iot(k) > iot(30) And iot(30) > iot(k + 1))) Then
+                                OrElse (ios(k) > ios(k + 1) And ios(k) >= ios(30) And ios(30) >= ios(k + 1))) _
+                                AndAlso ((iot(k) <= iot(k + 1) And iot(k) <= iot(30) And iot(30) < iot(k + 1)) _
+                                OrElse (iot(k) > iot(k + 1) And iot(k) > iot(30) And iot(30) >= iot(k + 1))) Then
                             Else
                                 GoTo loop2
                             End If
@@ -229,15 +229,15 @@ loop2:
                             saisyo = False
 
                             If ios(k) = ios(k + 1) Then
-                                If (iot(k) <= iot(k + 1) And iot(k) <= iot(30) And iot(30) <= iot(k + 1)) _
-                                    OrElse (iot(k) > iot(k + 1) And iot(k) > iot(30) And iot(30) > iot(k + 1)) Then
+                                If (iot(k) <= iot(k + 1) And iot(k) <= iot(30) And iot(30) < iot(k + 1)) _
+                                    OrElse (iot(k) > iot(k + 1) And iot(k) > iot(30) And iot(30) >= iot(k + 1)) Then
                                 Else
                                     GoTo loop11
                                 End If
                             ElseIf ((ios(k) <= ios(k + 1) And ios(k) <= ios(30) And ios(30) <= ios(k + 1)) _
-                                OrElse (ios(k) > ios(k + 1) And ios(k) > ios(30) And ios(30) > ios(k + 1))) _
-                                AndAlso ((iot(k) <= iot(k + 1) And iot(k) <= iot(30) And iot(30) <= iot(k + 1)) _
-                                OrElse (iot(k) > iot(k + 1) And iot(k) > iot(30) And iot(30) > iot(k + 1))) Then
+                                OrElse (ios(k) > ios(k + 1) And ios(k) >= ios(30) And ios(30) >= ios(k + 1))) _
+                                AndAlso ((iot(k) <= iot(k + 1) And iot(k) <= iot(30) And iot(30) < iot(k + 1)) _
+                                OrElse (iot(k) > iot(k + 1) And iot(k) > iot(30) And iot(30) >= iot(k + 1))) Then
                             Else
                                 GoTo loop12
                             End If
@@ -329,15 +329,15 @@ loop12:
                             saisyo = False
 
                             If ios(k) = ios(k + 1) Then
-                                If (iot(k) <= iot(k + 1) And iot(k) <= iot(30) And iot(30) <= iot(k + 1)) _
-                                    OrElse (iot(k) > iot(k + 1) And iot(k) > iot(30) And iot(30) > iot(k + 1)) Then
+                                If (iot(k) <= iot(k + 1) And iot(k) <= iot(30) And iot(30) < iot(k + 1)) _
+                                    OrElse (iot(k) > iot(k + 1) And iot(k) > iot(30) And iot(30) >= iot(k + 1)) Then
                                 Else
                                     GoTo loop3
                                 End If
                             ElseIf ((ios(k) <= ios(k + 1) And ios(k) <= ios(30) And ios(30) <= ios(k + 1)) _
-                                OrElse (ios(k) > ios(k + 1) And ios(k) > ios(30) And ios(30) > ios(k + 1))) _
-                                AndAlso ((iot(k) <= iot(k + 1) And iot(k) <= iot(30) And iot(30) <= iot(k + 1)) _
-                                OrElse (iot(k) > iot(k + 1) And iot(k) > iot(30) And iot(30) > iot(k + 1))) Then
+                                OrElse (ios(k) > ios(k + 1) And ios(k) >= ios(30) And ios(30) >= ios(k + 1))) _
+                                AndAlso ((iot(k) <= iot(k + 1) And iot(k) <= iot(30) And iot(30) < iot(k + 1)) _
+                                OrElse (iot(k) > iot(k + 1) And iot(k) > iot(30) And iot(30) >= iot(k + 1))) Then
                             Else
                                 GoTo loop4
                             End If
@@ -450,15 +450,15 @@ loop4:
                             saisyo = False
 
                             If ios(k) = ios(k + 1) Then
-                                If (iot(k) <= iot(k + 1) And iot(k) <= iot(30) And iot(30) <= iot(k + 1)) _
-                                    OrElse (iot(k) > iot(k + 1) And iot(k) > iot(30) And iot(30) > iot(k + 1)) Then
+                                If (iot(k) <= iot(k + 1) And iot(k) <= iot(30) And iot(30) < iot(k + 1)) _
+                                    OrElse (iot(k) > iot(k + 1) And iot(k) > iot(30) And iot(30) >= iot(k + 1)) Then
                                 Else
                                     GoTo loop5
                                 End If
                             ElseIf ((ios(k) <= ios(k + 1) And ios(k) <= ios(30) And ios(30) <= ios(k + 1)) _
-                                OrElse (ios(k) > ios(k + 1) And ios(k) > ios(30) And ios(30) > ios(k + 1))) _
-                                AndAlso ((iot(k) <= iot(k + 1) And iot(k) <= iot(30) And iot(30) <= iot(k + 1)) _
-                                OrElse (iot(k) > iot(k + 1) And iot(k) > iot(30) And iot(30) > iot(k + 1))) Then
+                                OrElse (ios(k) > ios(k + 1) And ios(k) >= ios(30) And ios(30) >= ios(k + 1))) _
+                                AndAlso ((iot(k) <= iot(k + 1) And iot(k) <= iot(30) And iot(30) < iot(k + 1)) _
+                                OrElse (iot(k) > iot(k + 1) And iot(k) > iot(30) And iot(30) >= iot(k + 1))) Then
                             Else
                                 GoTo loop6
                             End If
@@ -540,15 +540,15 @@ loop6:
                             saisyo = False
 
                             If ios(k) = ios(k + 1) Then
-                                If (iot(k) <= iot(k + 1) And iot(k) <= iot(30) And iot(30) <= iot(k + 1)) _
-                                    OrElse (iot(k) > iot(k + 1) And iot(k) > iot(30) And iot(30) > iot(k + 1)) Then
+                                If (iot(k) <= iot(k + 1) And iot(k) <= iot(30) And iot(30) < iot(k + 1)) _
+                                    OrElse (iot(k) > iot(k + 1) And iot(k) > iot(30) And iot(30) >= iot(k + 1)) Then
                                 Else
                                     GoTo loop15
                                 End If
                             ElseIf ((ios(k) <= ios(k + 1) And ios(k) <= ios(30) And ios(30) <= ios(k + 1)) _
-                                OrElse (ios(k) > ios(k + 1) And ios(k) > ios(30) And ios(30) > ios(k + 1))) _
-                                AndAlso ((iot(k) <= iot(k + 1) And iot(k) <= iot(30) And iot(30) <= iot(k + 1)) _
-                                OrElse (iot(k) > iot(k + 1) And iot(k) > iot(30) And iot(30) > iot(k + 1))) Then
+                                OrElse (ios(k) > ios(k + 1) And ios(k) >= ios(30) And ios(30) >= ios(k + 1))) _
+                                AndAlso ((iot(k) <= iot(k + 1) And iot(k) <= iot(30) And iot(30) < iot(k + 1)) _
+                                OrElse (iot(k) > iot(k + 1) And iot(k) > iot(30) And iot(30) >= iot(k + 1))) Then
                             Else
                                 GoTo loop16
                             End If
@@ -594,27 +594,27 @@ loop16:
         For aa = 1 To ma.mh.LineCount
 
             If ma.mh.CadData(aa, 8) = ma.mh.Kaisu And ma.mh.CadData(aa, 0) = 7 Then
-                ' The margin is added before the corners are ordered, so it widens the box only
-                ' when point 1 is the lower end. With x1 = 500 and x2 = 100 the box runs from 160
-                ' to 440. wxx1 to wyy2 are left holding these padded values.
+                ' The margin is added before the corners are ordered, and the ordering moves it to
+                ' the outer side, so the box is widened either way. With x1 = 500 and x2 = 100 the
+                ' box runs from 40 to 560. wxx1 to wyy2 are left holding these padded values.
                 ma.mh.wxx1 = ma.mh.CadData(aa, 1) - 60
                 ma.mh.wyy1 = ma.mh.CadData(aa, 2) - 60
                 ma.mh.wxx2 = ma.mh.CadData(aa, 3) + 60
                 ma.mh.wyy2 = ma.mh.CadData(aa, 4) + 60
 
-                If ma.mh.wxx1 < ma.mh.wxx2 Then
+                If ma.mh.wxx1 + 60 < ma.mh.wxx2 - 60 Then
                     axx1 = ma.mh.wxx1
                     axx2 = ma.mh.wxx2
                 Else
-                    axx2 = ma.mh.wxx1
-                    axx1 = ma.mh.wxx2
+                    axx2 = ma.mh.wxx1 + 120
+                    axx1 = ma.mh.wxx2 - 120
                 End If
-                If ma.mh.wyy1 < ma.mh.wyy2 Then
+                If ma.mh.wyy1 + 60 < ma.mh.wyy2 - 60 Then
                     ayy1 = ma.mh.wyy1
                     ayy2 = ma.mh.wyy2
                 Else
-                    ayy2 = ma.mh.wyy1
-                    ayy1 = ma.mh.wyy2
+                    ayy2 = ma.mh.wyy1 + 120
+                    ayy1 = ma.mh.wyy2 - 120
                 End If
 
                 ' The comparisons are strict, so a click exactly on the padded edge is not a pick.
