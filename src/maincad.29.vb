@@ -372,7 +372,7 @@ PrintNAGE:
                     Else
                         Exit Sub
                     End If
-                ElseIf mh.Kaidate = 1 And Val(Me.Text階高１階.Text) > 3500 Or Val(Me.Text階高２階.Text) > 3500 Then
+                ElseIf mh.Kaidate = 1 And (Val(Me.Text階高１階.Text) > 3500 Or Val(Me.Text階高２階.Text) > 3500) Then
                     If MessageBox.Show(ml.mzy, ml.kfm, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
                     Else
                         Exit Sub
