@@ -39,8 +39,11 @@ Partial Public Class maincad
         CX = mh.ptStart.X / mh.scaleFactor + Genten_XMin
         CY = -mh.ptStart.Y / mh.scaleFactor + Genten_YMin
 
-        If mh.WorkStyle = 35 Then
-            ' In mode 35 the construction points are divided by the old scale here and multiplied
+        If mh.WorkStyle = 35 AndAlso mh.drawFlag = True AndAlso
+            Control.ModifierKeys <> Keys.Shift AndAlso Control.ModifierKeys <> Keys.Control AndAlso
+            If(e.Delta < 0, Not (mh.scaleFactor - 0.005F < 0.01), Not (mh.scaleFactor + 0.005F > 0.08)) Then
+            ' In mode 35 the construction points are divided by the old scale here, only when a
+            ' zoom step within range will redraw them with drawFlag True, and multiplied
             ' by the new scale in the zoom branches below, which rescales them about the board
             ' origin. With SutiNyurokuDataCount 2 only points 0 and 1 are touched, with 3 points 0
             ' to 2, otherwise 0 to 3.
