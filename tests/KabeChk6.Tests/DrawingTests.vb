@@ -246,6 +246,23 @@ Public Class DrawingTests
            End Sub)
     End Sub
 
+    ' Panning with the arrow keys while a numeric-input figure (WorkStyle 35) is in progress
+    ' leaves its points where they are on the board.
+    <Fact>
+    Public Sub ArrowKeyPanKeepsTheNumericInputPoints()
+        Ui(Sub()
+               Dim f = Floor1()
+               mh.WorkStyle = 35 : mh.drawFlag = True : mh.SutiNyurokuDataCount = 2
+               mh.ptSakuzu(0) = New Point(200, 100) : mh.ptSakuzu(1) = New Point(300, 100)
+               For Each k In {Keys.Left, Keys.Right}
+                   GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.main_bord, New Object() {New KeyEventArgs(k)})
+               Next
+               mh.drawFlag = False : mh.WorkStyle = 0
+               Assert.Equal(New Point(200, 100), mh.ptSakuzu(0))
+               Assert.Equal(New Point(300, 100), mh.ptSakuzu(1))
+           End Sub)
+    End Sub
+
     <Fact>
     Public Sub QuasiWallOverAWallIsRefusedOnlyWithOpenings()
         Ui(Sub()
