@@ -214,6 +214,29 @@ Public Class CalcRuleTests
            End Sub)
     End Sub
 
+    ' tgh, the floor sections between openings: storey 1's grid lines 0, 910 and 5000; two
+    ' openings span 0-910 at 0 and 3640, so that span gets one section of 910 × 3640 = 3.3124 m²,
+    ' kept to 0.01; the span 910-5000 holds no opening and gets none.
+    <Fact>
+    Public Sub FloorSectionsBetweenOpenings()
+        Ui(Sub()
+               Dim f = MainWindow()
+               mh.SakuzuGosa = 5 : mh.Kaidate = 0 : mh.YukaKukakuCount = 0
+               mh.SinCount = 0 : mh.LineCount = 0
+               For Each x In {0, 910, 5000}
+                   mh.SinCount += 1
+                   For j = 0 To 29 : mh.SinData(mh.SinCount, j) = 0 : Next
+                   mh.SinData(mh.SinCount, 0) = 2 : mh.SinData(mh.SinCount, 2) = x : mh.SinData(mh.SinCount, 10) = 1
+               Next
+               CheckTests.Row(13, 0, 0, 0, 910, 1, 0)
+               CheckTests.Row(13, 3640, 0, 3640, 910, 1, 0)
+               Invoke(f, "tgh")
+               Dim sections = Enumerable.Range(1, mh.LineCount).Where(Function(i) CInt(mh.CadData(i, 0)) = 14).ToList()
+               Assert.Equal(4, sections.Count)
+               Assert.Equal(3.31, CDbl(mh.CadData(sections(0), 10)), 6)
+           End Sub)
+    End Sub
+
     ' TairyokukabeSantei, the wall lines the floor-stiffness table rests on: walls on a line give
     ' length × factor / 10 (walls under 899 count for nothing); the line is class 1 when that
     ' reaches 60 % of its width / 10 and 400, else 2 at the plan's edge and 3 inside; a class 1 or
