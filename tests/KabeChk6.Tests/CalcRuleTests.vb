@@ -37,6 +37,23 @@ Public Class CalcRuleTests
            End Sub)
     End Sub
 
+    ' The heavy-snow depth the user picked comes back after a switch to the general area and back,
+    ' whatever the stored default depth.
+    <Fact>
+    Public Sub SnowDepthComesBackWithTheHeavySnowArea()
+        Ui(Sub()
+               Dim f = MainWindow()
+               mh.SekisetuHukasa = 1 : mh.WSekisetuHukasa = 1
+               f.Group耐震積雪.Enabled = True
+               f.Radio積雪多雪.Checked = True
+               f.Radio積雪20.Checked = True
+               f.Radio積雪一般.Checked = True
+               f.Radio積雪多雪.Checked = True
+               Assert.True(f.Radio積雪20.Checked)
+               Assert.False(f.Radio積雪10.Checked)
+           End Sub)
+    End Sub
+
     ' The quarter rule's side ratio: smaller over larger side, cut to 0.01; 0.5 or more passes.
     <Fact>
     Public Sub QuarterSideRatioPassesFromHalf()
