@@ -233,6 +233,27 @@ Public Class DrawingTests
            End Sub)
     End Sub
 
+    ' tiy, a polygonal floor picked by a click level with a corner where the outline keeps rising:
+    ' the ray crosses there once, so the click at (1000, 1000) is inside (the next edge going up
+    ' right, then up left).
+    <Fact>
+    Public Sub PolygonFloorPickCountsARisingCornerOnce()
+        Ui(Sub()
+               Dim f = Floor1()
+               mh.TakakuYukaCount = 1 : mh.SentakuTakakuYukaCount = 0
+               mh.WorkSentakuSyile = 0 : mh.WorkStyle = 6
+               For Each p In {({0, 0}), ({2000, 0}), ({3000, 1000}), ({3500, 2000}), ({0, 2000})}
+                   CheckTests.Row(500, p(0), p(1), 0, 0, 1, 1)
+               Next
+               SetField(f, "imq", 1000.0) : SetField(f, "imr", 1000.0)
+               Invoke(f, "tiy")
+               Assert.Equal(1, CInt(mh.SentakuTakakuYukaCount))
+               mh.CadData(4, 1) = 2500 : mh.SentakuTakakuYukaCount = 0
+               Invoke(f, "tiy")
+               Assert.Equal(1, CInt(mh.SentakuTakakuYukaCount))
+           End Sub)
+    End Sub
+
     <Fact>
     Public Sub ClickBesideAnAxisAddsNoSecondAxis()
         Ui(Sub()
