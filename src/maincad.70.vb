@@ -258,7 +258,8 @@ tjfLBL_99:
                 ' The hit box is the stored endpoints widened by 60 on each side and tested with
                 ' strict bounds, so a click exactly on its edge misses; the first matching
                 ' annotation wins.
-                If mh.wxx1 < imq And imq < mh.wxx2 And mh.wyy1 < imr And imr < mh.wyy2 Then
+                If Math.Min(mh.wxx1, mh.wxx2 - 120) < imq And imq < Math.Max(mh.wxx2, mh.wxx1 + 120) _
+                    And Math.Min(mh.wyy1, mh.wyy2 - 120) < imr And imr < Math.Max(mh.wyy2, mh.wyy1 + 120) Then
                     mh.CadData(ix, 7) = 5
                     mh.CadData(ix, 10) = 4
                     '---------------------------
