@@ -149,6 +149,50 @@ Public Class CalcRuleTests
            End Sub)
     End Sub
 
+    ' CalcSideEndArea (through tci), a four-cornered group drawn as corners (1000, 0), (3000, 0),
+    ' (3000, 1000), (1000, 1000), crossing the low-X quarter line x 2000 of 0..8000: its part is
+    ' 1000 × 1000, 1 m² (doubled sum 2), × 0.4 = 0.4 -> 0.40.
+    <Fact>
+    Public Sub QuarterStripGroupPart()
+        Ui(Sub()
+               Dim f = MainWindow()
+               mh.LineCount = 0 : mh.Kaku4Count = 1 : mh.TakakuYukaCount = 0
+               For Each t As Array In {mh.JusikuBalMenseki, mh.MaxWidthX1, mh.MaxWidthX2, mh.MaxWidthY1, mh.MaxWidthY2}
+                   Array.Clear(t, 0, t.Length)
+               Next
+               mh.MaxWidthX2(1) = 8000
+               Dim xy(,) As Double = {{1000, 0, 3000, 0}, {3000, 0, 3000, 1000}, {3000, 1000, 1000, 1000}, {1000, 1000, 1000, 0}}
+               For i = 0 To 3
+                   CheckTests.Row(2, xy(i, 0), xy(i, 1), xy(i, 2), xy(i, 3), 1, 1)
+                   mh.CadData(mh.LineCount, 5) = ma.ml.MarkText() : mh.CadData(mh.LineCount, 11) = 1
+               Next
+               Invoke(f, "tci")
+               Assert.Equal(0.4, CDbl(mh.JusikuBalMenseki(1, 0)), 6)
+           End Sub)
+    End Sub
+
+    ' tch's free-shape attic blocks (tcl), a block 4000 × 1000.55 from the origin against the
+    ' low-X quarter line x 2000 of 0..8000, height 2.1: the part is 2000 × 1000.55, about 2.001 m²
+    ' (the crossings are cut to one decimal) -> 2.01. The top edge's crossing must be found.
+    <Fact>
+    Public Sub QuarterStripAtticBlockPart()
+        Ui(Sub()
+               Dim f = MainWindow()
+               mh.LineCount = 0 : mh.Kaku4Count = 1
+               For Each t As Array In {mh.MaxWidthX1, mh.MaxWidthX2, mh.MaxWidthY1, mh.MaxWidthY2, mh.MaxKoyaTakasa}
+                   Array.Clear(t, 0, t.Length)
+               Next
+               mh.MaxWidthX2(1) = 8000 : mh.MaxKoyaTakasa(1) = 2.1
+               Dim xy(,) As Double = {{0, 0, 4000, 0}, {4000, 0, 4000, 1000.55}, {4000, 1000.55, 0, 1000.55}, {0, 1000.55, 0, 0}}
+               For i = 0 To 3
+                   CheckTests.Row(10, xy(i, 0), xy(i, 1), xy(i, 2), xy(i, 3), 1, 1)
+                   mh.CadData(mh.LineCount, 11) = 1
+               Next
+               Invoke(f, "tch")
+               Assert.Equal(2.01, CDbl(mh.JusikuKoyaMenseki(1, 0)), 6)
+           End Sub)
+    End Sub
+
     ' SetugoKeisanAll on two joints of one line with no beams: N = width × 0.5 less 0.6 (T) and
     ' less 1 (C), summed, then the fitting size from the N value's band. Rows are marked as the
     ' program marks them (column 15 = ml.lnv).
