@@ -249,6 +249,9 @@ Partial Public Class maincad
 ' strictly between their x values, in either order. Otherwise this triangle ends at LOOP2, so n
 ' never reaches 3.
 MANDARA1:
+                                                    ' Two edges meeting at a vertex on the line give the same
+                                                    ' crossing, which is counted once.
+                                                    If n = 1 And ios(4) = tmpX1(0) And iot(4) = tmpY1(0) Then GoTo MANDARA2
                                                     tmpX1(n) = ios(4)
                                                     tmpY1(n) = iot(4)
 
