@@ -186,6 +186,24 @@ Public Class FileJobTests
            End Sub)
     End Sub
 
+    ' The X axis view draws the read-in rows: a line whose record had no line type (column 5 left
+    ' 0) and a text whose block name gave no height (column 3 is 0).
+    <Fact>
+    Public Sub DxfAxisViewDrawsRowsWithoutLineTypeOrHeight()
+        Ui(Sub()
+               Dim f = MainWindow()
+               mh.JikuHyoji = 1 : mh.DxfDataXcount = 0
+               ' The line widths by colour, as the settings (slots 70-75) give them.
+               For i = 0 To 6 : mh.DxfLineHaba(i) = 0 : Next
+               Invoke(f, "tcs")
+               Array.Clear(mh.DxfDataX, 0, mh.DxfDataX.Length)
+               mh.DxfDataX(1, 0) = 1 : mh.DxfDataX(1, 3) = 1000
+               mh.DxfDataX(2, 0) = 3 : mh.DxfDataX(2, 5) = 1 : mh.DxfDataX(2, 6) = "X1"
+               mh.DxfDataXcount = 2
+               Invoke(f, "tdi")
+           End Sub)
+    End Sub
+
     ' The settings file is KihonFolder & a hidden name: with the stand-in that is the folder itself,
     ' which no file write can open, so the test points KihonFolder at a file name of its own.
     <Fact>
