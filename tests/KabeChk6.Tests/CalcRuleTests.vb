@@ -54,6 +54,21 @@ Public Class CalcRuleTests
            End Sub)
     End Sub
 
+    ' tdr: the share of storey 2's wall length with a storey 1 wall under it. Each upper wall is
+    ' drawn the other way from the shorter lower wall beneath it: 1820 of 3640 = 0.5 both ways.
+    <Fact>
+    Public Sub WallsUnderUpperWallsCountInEitherDirection()
+        Ui(Sub()
+               Dim f = MainWindow()
+               mh.Kaidate = 1 : mh.SakuzuGosa = 0 : mh.LineCount = 0
+               CheckTests.Row(4, 3640, 0, 0, 0, 2, 1) : CheckTests.Row(4, 0, 0, 1820, 0, 1, 1)
+               CheckTests.Row(4, 0, 3640, 0, 0, 2, 1) : CheckTests.Row(4, 0, 0, 0, 1820, 1, 1)
+               Invoke(f, "tdr")
+               Assert.Equal(0.5, CDbl(mh.TyokaKabeRituX(1)), 6)
+               Assert.Equal(0.5, CDbl(mh.TyokaKabeRituY(1)), 6)
+           End Sub)
+    End Sub
+
     ' The quarter rule's side ratio: smaller over larger side, cut to 0.01; 0.5 or more passes.
     <Fact>
     Public Sub QuarterSideRatioPassesFromHalf()
