@@ -254,6 +254,29 @@ Public Class DrawingTests
            End Sub)
     End Sub
 
+    ' tdk: a rectangle whose centre lies in a triangle floor, on the height of the triangle's
+    ' middle vertex (1000, 500), overlaps it, whichever way the edge after that vertex runs.
+    <Fact>
+    Public Sub RectangleInATriangleOnItsMiddleVertexHeightOverlaps()
+        Ui(Sub()
+               Dim f = Floor1()
+               mh.WorkStyle = 3 : mh.Kaku3Count = 1
+               SetField(f, "ijx", 0) : SetField(f, "iov", 1)
+               For Each c In {New Double() {3000, 2000, 900}, New Double() {500, 1000, 600}}
+                   mh.LineCount = 0
+                   CheckTests.Row(5, 0, 0, 1000, 500, 1, 1)
+                   CheckTests.Row(5, 1000, 500, c(0), c(1), 1, 1)
+                   CheckTests.Row(5, c(0), c(1), 0, 0, 1, 1)
+                   SetField(f, "ijv", c(2)) : SetField(f, "ijw", 500.0)
+                   SetField(f, "ijn", c(2) - 10) : SetField(f, "ijp", c(2) + 10)
+                   SetField(f, "ijr", 490.0) : SetField(f, "ijt", 510.0)
+                   mh.YukaJuhukuUMU = False
+                   Invoke(f, "tdk")
+                   Assert.True(mh.YukaJuhukuUMU)
+               Next
+           End Sub)
+    End Sub
+
     <Fact>
     Public Sub ClickBesideAnAxisAddsNoSecondAxis()
         Ui(Sub()
