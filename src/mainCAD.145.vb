@@ -158,6 +158,9 @@ Partial Public Class maincad
                                                     hani = True
                                                 End If
                                             End If
+                                            ' Two edges meeting at a vertex on the line give the same
+                                            ' crossing, which is counted once.
+                                            If n_kouten = 1 And hanteiX(4) = koutenX(0) And hanteiY(4) = koutenY(0) Then hani = False
                                             If hani Then
                                                 koutenX(n_kouten) = hanteiX(4)
                                                 koutenY(n_kouten) = hanteiY(4)
@@ -271,6 +274,9 @@ Partial Public Class maincad
                                                     hani = True
                                                 End If
                                             End If
+                                            ' Two edges meeting at a vertex on the line give the same
+                                            ' crossing, which is counted once.
+                                            If n_kouten = 1 And hanteiX(4) = koutenX(0) And hanteiY(4) = koutenY(0) Then hani = False
                                             If hani Then
                                                 koutenX(n_kouten) = hanteiX(4)
                                                 koutenY(n_kouten) = hanteiY(4)
@@ -446,6 +452,9 @@ Partial Public Class maincad
                                             hani = True
                                         End If
                                     End If
+                                    ' Two edges meeting at a vertex on the line give the same
+                                    ' crossing, which is counted once.
+                                    If n_kouten = 1 And hanteiX(5) = koutenX(0) And hanteiY(5) = koutenY(0) Then hani = False
                                     If hani Then
                                         koutenX(n_kouten) = hanteiX(5)
                                         koutenY(n_kouten) = hanteiY(5)
