@@ -281,9 +281,9 @@ Partial Public Class insatu
                     If (s = ml.点線) Then p.DashStyle = DashStyle.Dot
                     If (s = ml.一点鎖線) Then p.DashStyle = DashStyle.DashDot
                     If (s = ml.二点鎖線) Then p.DashStyle = DashStyle.DashDotDot
-                    ' The colour index must be at least 1, since it selects the DxfLineHaba entry
-                    ' one below it.
-                    If (mh.DxfLineHaba(CInt(mh.DxfDataX(ii, 5) - 1)) = 1) Then p.Width = 40 Else p.Width = 10
+                    ' The colour index selects the DxfLineHaba entry one below it; an index below 1
+                    ' gives the thin pen.
+                    If (mh.DxfDataX(ii, 5) >= 1 AndAlso mh.DxfLineHaba(CInt(mh.DxfDataX(ii, 5) - 1)) = 1) Then p.Width = 40 Else p.Width = 10
                     ' Column 0 gives the entity type: 1 is a line from columns 1 to 4, 2 is a
                     ' circle with centre in 1 and 2 and radius in 3, and 3 is text at 1 and 2 with
                     ' height in 3 and string in 6.
@@ -305,7 +305,7 @@ Partial Public Class insatu
                         ' Text is drawn unflipped, so its y is negated and its height subtracted
                         ' to put the bottom of the text on the drawing y.
                         g.ScaleTransform(1, -1)
-                        fontsz = mh.DxfDataX(ii, 3) * 3
+                        fontsz = Max(CSng(mh.DxfDataX(ii, 3) * 3), 1)
                         f.Dispose()
                         If (mh.InsatuFont = ml.フリー枠全般) Then
                             f = New Font(ml.フリー枠明朝, fontsz, FontStyle.Regular)
@@ -342,7 +342,7 @@ Partial Public Class insatu
                     If (s = ml.点線) Then p.DashStyle = DashStyle.Dot
                     If (s = ml.一点鎖線) Then p.DashStyle = DashStyle.DashDot
                     If (s = ml.二点鎖線) Then p.DashStyle = DashStyle.DashDotDot
-                    If (mh.DxfLineHaba(CInt(mh.DxfDataY(ii, 5) - 1)) = 1) Then p.Width = 40 Else p.Width = 10
+                    If (mh.DxfDataY(ii, 5) >= 1 AndAlso mh.DxfLineHaba(CInt(mh.DxfDataY(ii, 5) - 1)) = 1) Then p.Width = 40 Else p.Width = 10
                     If (mh.DxfDataY(ii, 0) = 1) Then
                         For jj = 1 To 4
                             dxfXY(jj) = Int(Val(mh.DxfDataY(ii, jj)))
@@ -355,7 +355,7 @@ Partial Public Class insatu
                         g.DrawEllipse(p, dxfXY(1) - dxfXY(3), dxfXY(2) - dxfXY(3), dxfXY(3) * 2.0!, dxfXY(3) * 2.0!)
                     ElseIf (mh.DxfDataY(ii, 0) = 3) Then
                         g.ScaleTransform(1, -1)
-                        fontsz = mh.DxfDataY(ii, 3) * 3
+                        fontsz = Max(CSng(mh.DxfDataY(ii, 3) * 3), 1)
                         f.Dispose()
                         If (mh.InsatuFont = ml.フリー枠全般) Then
                             f = New Font(ml.フリー枠明朝, fontsz, FontStyle.Regular)
