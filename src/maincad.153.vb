@@ -88,13 +88,13 @@ Partial Public Class maincad
                         ' rejected nor queried.
                         If kk1 >= kk2 - 0.1 And kk1 <= kk2 + 0.1 Or _
                             kk1 <= kk2 - 0.1 And kk1 >= kk2 + 0.1 Then
-                            ' Unlike the axis-aligned cases, both endpoints here must lie strictly
-                            ' inside the earlier line's column 1 to column 3 range, at least soubi
-                            ' from its ends.
-                            If ma.mh.CadData(ma.mh.LineCount, 1) >= ma.mh.CadData(k, 1) + soubi And _
-                               ma.mh.CadData(ma.mh.LineCount, 1) <= ma.mh.CadData(k, 3) - soubi And _
-                               ma.mh.CadData(ma.mh.LineCount, 3) >= ma.mh.CadData(k, 1) + soubi And _
-                               ma.mh.CadData(ma.mh.LineCount, 3) <= ma.mh.CadData(k, 3) - soubi Then
+                            ' As in the axis-aligned cases, both endpoints here must lie inside the
+                            ' earlier line's column 1 to column 3 range widened by soubi at both
+                            ' ends.
+                            If ma.mh.CadData(ma.mh.LineCount, 1) >= ma.mh.CadData(k, 1) - soubi And _
+                               ma.mh.CadData(ma.mh.LineCount, 1) <= ma.mh.CadData(k, 3) + soubi And _
+                               ma.mh.CadData(ma.mh.LineCount, 3) >= ma.mh.CadData(k, 1) - soubi And _
+                               ma.mh.CadData(ma.mh.LineCount, 3) <= ma.mh.CadData(k, 3) + soubi Then
                                 ' Each endpoint's y must lie within soubi of the earlier line,
                                 ' extended from its first endpoint with slope kk2. Example: for an
                                 ' earlier line (0,0)-(10,5), a new x of 4 expects y = 2 and
@@ -110,10 +110,10 @@ Partial Public Class maincad
                             ' new one. It measures from the new line's first endpoint but still
                             ' uses kk2, which is reasonable because the two slopes already agree
                             ' within 0.1.
-                            If ma.mh.CadData(k, 1) >= ma.mh.CadData(ma.mh.LineCount, 1) + soubi And _
-                                   ma.mh.CadData(k, 1) <= ma.mh.CadData(ma.mh.LineCount, 3) - soubi And _
-                                   ma.mh.CadData(k, 3) >= ma.mh.CadData(ma.mh.LineCount, 1) + soubi And _
-                                   ma.mh.CadData(k, 3) <= ma.mh.CadData(ma.mh.LineCount, 3) - soubi Then
+                            If ma.mh.CadData(k, 1) >= ma.mh.CadData(ma.mh.LineCount, 1) - soubi And _
+                                   ma.mh.CadData(k, 1) <= ma.mh.CadData(ma.mh.LineCount, 3) + soubi And _
+                                   ma.mh.CadData(k, 3) >= ma.mh.CadData(ma.mh.LineCount, 1) - soubi And _
+                                   ma.mh.CadData(k, 3) <= ma.mh.CadData(ma.mh.LineCount, 3) + soubi Then
                                 If ma.mh.CadData(k, 2) >= (ma.mh.CadData(k, 1) - ma.mh.CadData(ma.mh.LineCount, 1)) * kk2 + ma.mh.CadData(ma.mh.LineCount, 2) - soubi And _
                                     ma.mh.CadData(k, 2) <= (ma.mh.CadData(k, 1) - ma.mh.CadData(ma.mh.LineCount, 1)) * kk2 + ma.mh.CadData(ma.mh.LineCount, 2) + soubi And _
                                     ma.mh.CadData(k, 4) >= (ma.mh.CadData(k, 3) - ma.mh.CadData(ma.mh.LineCount, 1)) * kk2 + ma.mh.CadData(ma.mh.LineCount, 2) - soubi And _
@@ -152,10 +152,10 @@ Partial Public Class maincad
                             kk2 = (ma.mh.CadData(k, 4) - ma.mh.CadData(k, 2)) / (ma.mh.CadData(k, 3) - ma.mh.CadData(k, 1))
                             If kk1 >= kk2 - 0.1 And kk1 <= kk2 + 0.1 Or _
                                kk1 <= kk2 - 0.1 And kk1 >= kk2 + 0.1 Then
-                                If ma.mh.CadData(ma.mh.LineCount, 1) >= ma.mh.CadData(k, 1) + soubi And _
-                                   ma.mh.CadData(ma.mh.LineCount, 1) <= ma.mh.CadData(k, 3) - soubi And _
-                                   ma.mh.CadData(ma.mh.LineCount, 3) >= ma.mh.CadData(k, 1) + soubi And _
-                                   ma.mh.CadData(ma.mh.LineCount, 3) <= ma.mh.CadData(k, 3) - soubi Then
+                                If ma.mh.CadData(ma.mh.LineCount, 1) >= ma.mh.CadData(k, 1) - soubi And _
+                                   ma.mh.CadData(ma.mh.LineCount, 1) <= ma.mh.CadData(k, 3) + soubi And _
+                                   ma.mh.CadData(ma.mh.LineCount, 3) >= ma.mh.CadData(k, 1) - soubi And _
+                                   ma.mh.CadData(ma.mh.LineCount, 3) <= ma.mh.CadData(k, 3) + soubi Then
                                     If ma.mh.CadData(ma.mh.LineCount, 2) >= (ma.mh.CadData(ma.mh.LineCount, 1) - ma.mh.CadData(k, 1)) * kk2 + ma.mh.CadData(k, 2) - soubi And _
                                        ma.mh.CadData(ma.mh.LineCount, 2) <= (ma.mh.CadData(ma.mh.LineCount, 1) - ma.mh.CadData(k, 1)) * kk2 + ma.mh.CadData(k, 2) + soubi And _
                                        ma.mh.CadData(ma.mh.LineCount, 4) >= (ma.mh.CadData(ma.mh.LineCount, 3) - ma.mh.CadData(k, 1)) * kk2 + ma.mh.CadData(k, 2) - soubi And _
@@ -163,10 +163,10 @@ Partial Public Class maincad
                                         GoTo Reject
                                     End If
                                 End If
-                                If ma.mh.CadData(k, 1) >= ma.mh.CadData(ma.mh.LineCount, 1) + soubi And _
-                                       ma.mh.CadData(k, 1) <= ma.mh.CadData(ma.mh.LineCount, 3) - soubi And _
-                                       ma.mh.CadData(k, 3) >= ma.mh.CadData(ma.mh.LineCount, 1) + soubi And _
-                                       ma.mh.CadData(k, 3) <= ma.mh.CadData(ma.mh.LineCount, 3) - soubi Then
+                                If ma.mh.CadData(k, 1) >= ma.mh.CadData(ma.mh.LineCount, 1) - soubi And _
+                                       ma.mh.CadData(k, 1) <= ma.mh.CadData(ma.mh.LineCount, 3) + soubi And _
+                                       ma.mh.CadData(k, 3) >= ma.mh.CadData(ma.mh.LineCount, 1) - soubi And _
+                                       ma.mh.CadData(k, 3) <= ma.mh.CadData(ma.mh.LineCount, 3) + soubi Then
                                     If ma.mh.CadData(k, 2) >= (ma.mh.CadData(k, 1) - ma.mh.CadData(ma.mh.LineCount, 1)) * kk2 + ma.mh.CadData(ma.mh.LineCount, 2) - soubi And _
                                        ma.mh.CadData(k, 2) <= (ma.mh.CadData(k, 1) - ma.mh.CadData(ma.mh.LineCount, 1)) * kk2 + ma.mh.CadData(ma.mh.LineCount, 2) + soubi And _
                                        ma.mh.CadData(k, 4) >= (ma.mh.CadData(k, 3) - ma.mh.CadData(ma.mh.LineCount, 1)) * kk2 + ma.mh.CadData(ma.mh.LineCount, 2) - soubi And _
@@ -198,10 +198,10 @@ Partial Public Class maincad
                                   (ma.mh.CadData(k, 1) - ma.mh.CadData(k, 3))
                             If kk1 >= kk2 - 0.1 And kk1 <= kk2 + 0.1 Or _
                                kk1 <= kk2 - 0.1 And kk1 >= kk2 + 0.1 Then
-                                If ma.mh.CadData(ma.mh.LineCount, 3) >= Math.Min(ma.mh.CadData(k, 1), ma.mh.CadData(k, 3)) + soubi And _
-                                   ma.mh.CadData(ma.mh.LineCount, 3) <= Math.Max(ma.mh.CadData(k, 1), ma.mh.CadData(k, 3)) - soubi And _
-                                   ma.mh.CadData(ma.mh.LineCount, 1) >= Math.Min(ma.mh.CadData(k, 1), ma.mh.CadData(k, 3)) + soubi And _
-                                   ma.mh.CadData(ma.mh.LineCount, 1) <= Math.Max(ma.mh.CadData(k, 1), ma.mh.CadData(k, 3)) - soubi Then
+                                If ma.mh.CadData(ma.mh.LineCount, 3) >= Math.Min(ma.mh.CadData(k, 1), ma.mh.CadData(k, 3)) - soubi And _
+                                   ma.mh.CadData(ma.mh.LineCount, 3) <= Math.Max(ma.mh.CadData(k, 1), ma.mh.CadData(k, 3)) + soubi And _
+                                   ma.mh.CadData(ma.mh.LineCount, 1) >= Math.Min(ma.mh.CadData(k, 1), ma.mh.CadData(k, 3)) - soubi And _
+                                   ma.mh.CadData(ma.mh.LineCount, 1) <= Math.Max(ma.mh.CadData(k, 1), ma.mh.CadData(k, 3)) + soubi Then
                                     ' The expected y is measured from the earlier line's column
                                     ' 3/4 endpoint, which may be either end of its x range.
                                     ' Example: for an earlier line (10,5)-(0,0), a new x of 4
@@ -213,10 +213,10 @@ Partial Public Class maincad
                                         GoTo Reject
                                     End If
                                 End If
-                                If ma.mh.CadData(k, 3) >= ma.mh.CadData(ma.mh.LineCount, 3) + soubi And _
-                                   ma.mh.CadData(k, 3) <= ma.mh.CadData(ma.mh.LineCount, 1) - soubi And _
-                                   ma.mh.CadData(k, 1) >= ma.mh.CadData(ma.mh.LineCount, 3) + soubi And _
-                                   ma.mh.CadData(k, 1) <= ma.mh.CadData(ma.mh.LineCount, 1) - soubi Then
+                                If ma.mh.CadData(k, 3) >= ma.mh.CadData(ma.mh.LineCount, 3) - soubi And _
+                                   ma.mh.CadData(k, 3) <= ma.mh.CadData(ma.mh.LineCount, 1) + soubi And _
+                                   ma.mh.CadData(k, 1) >= ma.mh.CadData(ma.mh.LineCount, 3) - soubi And _
+                                   ma.mh.CadData(k, 1) <= ma.mh.CadData(ma.mh.LineCount, 1) + soubi Then
                                     If ma.mh.CadData(k, 4) >= ma.mh.CadData(ma.mh.LineCount, 4) + (ma.mh.CadData(k, 3) - ma.mh.CadData(ma.mh.LineCount, 3)) * kk2 - soubi And _
                                         ma.mh.CadData(k, 4) <= ma.mh.CadData(ma.mh.LineCount, 4) + (ma.mh.CadData(k, 3) - ma.mh.CadData(ma.mh.LineCount, 3)) * kk2 + soubi And _
                                         ma.mh.CadData(k, 2) >= ma.mh.CadData(ma.mh.LineCount, 4) + (ma.mh.CadData(k, 1) - ma.mh.CadData(ma.mh.LineCount, 3)) * kk2 - soubi And _
