@@ -278,6 +278,22 @@ Public Class DrawingTests
     End Sub
 
     <Fact>
+    Public Sub SameSlopedWallTwiceIsTakenBack()
+        Ui(Sub()
+               Dim f = Floor1()
+               WallTool()
+               ' A shallow wall (direction 3), then steep walls leaning either way (direction 4).
+               TwoClicks(f, 100, 100, 300, 200)
+               TwoClicks(f, 100, 100, 300, 200)
+               TwoClicks(f, 400, 100, 450, 300)
+               TwoClicks(f, 400, 100, 450, 300)
+               TwoClicks(f, 600, 100, 550, 300)
+               TwoClicks(f, 600, 100, 550, 300)
+               Assert.Equal(3, Rows(4, 1))
+           End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ClickBesideAnAxisAddsNoSecondAxis()
         Ui(Sub()
                Dim f = Floor1()
