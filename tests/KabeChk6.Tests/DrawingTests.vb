@@ -164,6 +164,19 @@ Public Class DrawingTests
            End Sub)
     End Sub
 
+    <Fact>
+    Public Sub DeselectDropsThePendingCopy()
+        Ui(Sub()
+               Dim f = Floor1()
+               WallTool()
+               TwoClicks(f, 100, 100, 300, 100)
+               ' Three copied lines wait in imz to be placed.
+               SetField(f, "ina", 3)
+               f.選択解除ToolStripMenuItem.PerformClick()
+               Assert.Equal(1, mh.LineCount)
+           End Sub)
+    End Sub
+
     ' --- J12 attribute editing ---
 
     <Fact>
