@@ -131,6 +131,26 @@ Public Class DrawingTests
            End Sub)
     End Sub
 
+    <Fact>
+    Public Sub UndoInAreaToolTakesBackTheNewestAreaGroup()
+        Ui(Sub()
+               Dim f = Floor1()
+               ' One area group of two rows on floor 1, as a file brings it; the area tool (mode 12, WorkStyle 120).
+               Array.Clear(mh.MensekiData, 0, mh.MensekiData.Length)
+               For i = 0 To 1
+                   mh.MensekiData(i, 0) = 1 : mh.MensekiData(i, 7) = 1 : mh.MensekiData(i, 8) = 1
+               Next
+               mh.MensekiCount = 2 : mh.KobetuMensekiCount = 1
+               mh.WorkSentakuSyile = 12 : mh.WorkStyle = 120
+               SetField(f, "iqb", False)
+               f.戻るToolStripMenuItem.Enabled = True
+               f.戻るToolStripMenuItem.PerformClick()
+               Assert.Equal(0, mh.KobetuMensekiCount)
+               Assert.Equal(0, CInt(mh.MensekiData(1, 8)))
+               Assert.False(f.戻るToolStripMenuItem.Enabled)
+           End Sub)
+    End Sub
+
     ' --- J11 bulk delete and copy ---
 
     <Fact>
