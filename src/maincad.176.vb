@@ -96,6 +96,7 @@ Partial Public Class maincad
                 toSecond = True
             ElseIf ma.mh.JusikuKaiMenseki1(0, 0) > 0 Then
                 skipA = True
+                jdat(1) = Fix((ma.mh.MaxTakakuMenseki(1, 1) - ma.mh.JusikuKoyaMenseki(1, 1) - ma.mh.JusikuKoyaMensekiTA1(2, 1) - ma.mh.JusikuKoyaMensekiTA1(3, 1)) * 100 + 0.5) / 100
             Else
                 ' The value × 100 plus 0.5 is truncated, which rounds to 2 decimals: 45.678
                 ' gives Fix(4568.3) / 100 = 45.68. Fix truncates toward zero, so this works as
@@ -109,6 +110,7 @@ Partial Public Class maincad
                 toSecond = True
             ElseIf ma.mh.JusikuKaiMenseki2(0, 0) > 0 Then
                 skipA = True
+                jdat(1) = Fix((ma.mh.MaxTakakuMenseki(2, 1) - ma.mh.JusikuKoyaMenseki(2, 1) - ma.mh.JusikuKoyaMensekiTA2(3, 1)) * 100 + 0.5) / 100
             Else
                 jdat(0) = Fix((ma.mh.MaxTakakuMenseki(2, 0) - ma.mh.JusikuKoyaMenseki(2, 0) - ma.mh.JusikuKoyaMensekiTA2(3, 0)) * 100 + 0.5) / 100
                 jdat(1) = Fix((ma.mh.MaxTakakuMenseki(2, 1) - ma.mh.JusikuKoyaMenseki(2, 1) - ma.mh.JusikuKoyaMensekiTA2(3, 1)) * 100 + 0.5) / 100
