@@ -117,6 +117,18 @@ Public Class DrawingTests
            End Sub)
     End Sub
 
+    ' 通り芯一括作成: the vertical axes are numbered 1, 2, ... in their own order, as the horizontal ones.
+    <Fact>
+    Public Sub BulkAxesNumberVerticalAxesFromOne()
+        Ui(Sub()
+               Dim f = Floor1()
+               CheckTests.Wall(0, 0, 3640, 0, 1) : CheckTests.Wall(0, 0, 0, 3640, 1) : CheckTests.Wall(3640, 0, 3640, 3640, 1)
+               AnsweringYes(Sub() Invoke(f, "通り芯一括作成処理"))
+               Assert.Equal(2, mh.XSinCount)
+               Assert.Equal({1.0, 2.0}, {CDbl(mh.SinData(mh.SinCount - 1, 9)), CDbl(mh.SinData(mh.SinCount, 9))})
+           End Sub)
+    End Sub
+
     <Fact>
     Public Sub RectangularFloorIsStoredAsFourEdgesAndUndoneTogether()
         Ui(Sub()
