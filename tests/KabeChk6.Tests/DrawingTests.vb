@@ -239,6 +239,22 @@ Public Class DrawingTests
            End Sub)
     End Sub
 
+    ' 選択して移動 (mode 0, WorkStyle 110) of two picked points 1000 apart by 1000: each end moves once.
+    <Fact>
+    Public Sub MoveOfPickedPointsShiftsEachEndOnce()
+        Ui(Sub()
+               Dim f = Floor1()
+               CheckTests.Row(5, 0, 0, 1000, 0, 1, 1) : CheckTests.Row(5, 1000, 0, 2000, 0, 1, 1)
+               mh.WorkSentakuSyile = 0 : mh.WorkStyle = 110 : mh.SentakuZumiChk = False
+               mh.SankakuDataCount = 2
+               mh.SankakuData(1, 1) = 0 : mh.SankakuData(1, 2) = 0 : mh.SankakuData(2, 1) = 1000 : mh.SankakuData(2, 2) = 0
+               f.Text属性移動Ｘ.Text = "1000" : f.Text属性移動Ｙ.Text = "0"
+               f.Text属性移動座標Ｘ.Text = "" : f.Text属性移動座標Ｙ.Text = ""
+               Invoke(f, "tml")
+               Assert.Equal({1000.0, 2000.0, 2000.0, 2000.0}, {CDbl(mh.CadData(1, 1)), CDbl(mh.CadData(1, 3)), CDbl(mh.CadData(2, 1)), CDbl(mh.CadData(2, 3))})
+           End Sub)
+    End Sub
+
     ' --- special wall spec copy ---
 
     <Fact>
