@@ -210,6 +210,23 @@ Public Class WeightPrintTests
            End Sub)
     End Sub
 
+    ' The detailed eaves choice fills the spans of the drawn plan in metres.
+    <Fact>
+    Public Sub DetailedEavesShowsSpansInMetres()
+        Ui(Sub()
+               Dim f = Fresh()
+               Try
+                   mh.Kaidate = 0 : mh.MaxWidthX2(1) = 6000 : mh.MaxWidthY2(1) = 8000
+                   f.Radio軒の出10.Checked = True
+                   f.Radio軒の出11.Checked = True
+                   Assert.Equal(6.0, Val(f.Text詳細建物短辺長1.Text), 3)
+                   Assert.Equal(8.0, Val(f.Text詳細建物長辺長1.Text), 3)
+               Finally
+                   mh.MaxWidthX2(1) = 0 : mh.MaxWidthY2(1) = 0
+               End Try
+           End Sub)
+    End Sub
+
     <Fact>
     Public Sub KeyInAWeightBoxRunsOnlyItsOwnFilter()
         Ui(Sub()
