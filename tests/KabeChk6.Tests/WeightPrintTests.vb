@@ -227,6 +227,26 @@ Public Class WeightPrintTests
            End Sub)
     End Sub
 
+    ' Strip footing, one storey in two parts with equal areas: weights 2 and 3 both go over area 2.
+    <Fact>
+    Public Sub StripFootingAverageTakesWeight3()
+        Ui(Sub()
+               Dim f = Fresh()
+               mh.Kaidate = 2
+               f.Check布基礎概算.Checked = True
+               Try
+                   f.Text地耐力重量1.Text = "100" : f.Text地耐力床面1.Text = "50"
+                   f.Text地耐力重量2.Text = "100" : f.Text地耐力重量3.Text = "50" : f.Text地耐力床面2.Text = "50"
+                   Reveal(f.Button布地耐力算定)
+                   f.Button布地耐力算定.PerformClick()
+                   ' 100 / 50 = 2, then (100 + 50) / 50 + 2 = 5.
+                   Assert.Equal(5.0, Val(f.Text布地耐力その他均.Text), 3)
+               Finally
+                   f.Check布基礎概算.Checked = False
+               End Try
+           End Sub)
+    End Sub
+
     <Fact>
     Public Sub KeyInAWeightBoxRunsOnlyItsOwnFilter()
         Ui(Sub()
