@@ -53,6 +53,17 @@ Public Class WeightPrintTests
                Assert.Equal("660", f.Label柱負担外壁荷重１階.Text)
                ' 200 * 2.8 / 2.8 = 200.
                Assert.Equal("200", f.Label柱負担内壁荷重１階.Text)
+               ' Loads over the entered floor area: none while that area is blank.
+               mh.計算ツールChk = False : f.Text柱負担１階床面積.Text = ""
+               f.Button柱負担計算1.PerformClick()
+               Assert.Equal("", f.Label柱負担外壁荷重１階.Text)
+               ' Eave-slope check with neither eave nor slope: the factor reads 可 and the roof keeps
+               ' its base load.
+               mh.屋根軒勾配Chk = True : f.Text建物軒出.Text = "" : f.Text建物屋根勾配.Text = ""
+               f.Combo柱負担屋根仕様.Text = "軽い屋根（スレート系）"
+               f.Button柱負担計算1.PerformClick()
+               Assert.Equal("990", f.Text柱負担屋根荷重.Text)
+               mh.屋根軒勾配Chk = False : mh.計算ツールChk = True
 
                ' Simple building weight of a one-storey house: roof area times the sum of the roof loads,
                ' then the total.
