@@ -57,13 +57,7 @@ Public Class WeightPrintTests
                mh.計算ツールChk = False : f.Text柱負担１階床面積.Text = ""
                f.Button柱負担計算1.PerformClick()
                Assert.Equal("", f.Label柱負担外壁荷重１階.Text)
-               ' Eave-slope check with neither eave nor slope: the factor reads 可 and the roof keeps
-               ' its base load.
-               mh.屋根軒勾配Chk = True : f.Text建物軒出.Text = "" : f.Text建物屋根勾配.Text = ""
-               f.Combo柱負担屋根仕様.Text = "軽い屋根（スレート系）"
-               f.Button柱負担計算1.PerformClick()
-               Assert.Equal("990", f.Text柱負担屋根荷重.Text)
-               mh.屋根軒勾配Chk = False : mh.計算ツールChk = True
+               mh.計算ツールChk = True
 
                ' Simple building weight of a one-storey house: roof area times the sum of the roof loads,
                ' then the total.
@@ -217,6 +211,10 @@ Public Class WeightPrintTests
                Assert.Equal("1.077", f.Label屋根面積割増係数.Text)
                ' Heavy roof 740 * 1.077 = 796.98 -> up to the next 10: 800.
                Assert.Equal(800.0, Val(f.Text柱負担屋根荷重.Text), 3)
+               ' Neither eave nor slope: the factor reads 可 and the roof keeps its base load.
+               f.Text建物屋根勾配.Text = "0"
+               f.Button柱負担計算1.PerformClick()
+               Assert.Equal(740.0, Val(f.Text柱負担屋根荷重.Text), 3)
                mh.屋根軒勾配Chk = False
            End Sub)
     End Sub
