@@ -69,6 +69,23 @@ Public Class CalcRuleTests
            End Sub)
     End Sub
 
+    ' tgj, two storeys with the exclusion option on and no floor-1 correction area: the floor-1
+    ' total is the sum of its rounded parts, not the value an earlier refresh left.
+    <Fact>
+    Public Sub FloorOneTotalWithoutCorrectionArea()
+        Ui(Sub()
+               Dim f = MainWindow()
+               f.Label地震１階.Text = "15" : f.Check考慮無床面有.Checked = True
+               mh.Kaidate = 1 : mh.SumKoryoMenseki(2) = 1 : mh.YukamensekiKoryoChk = True : mh.TyokuYukaMensekiChk = False
+               mh.SumYukaMenseki(1) = 80 : mh.SumYukaMensekiB(1) = 80 : mh.JisinRyoku(1) = 0
+               mh.SumBalMenseki(1) = 0 : mh.SumKoyauraMenseki(1) = 0 : mh.SumKoyauraSakujoMenseki(1) = 0
+               mh.SumOHMenseki(1) = 0 : mh.SumPochMenseki(1) = 0 : mh.SumKoryoHoseiMenseki(1) = 0
+               mh.SumYukaMenseki(2) = 0 : mh.TyokuYukaMenseki(1) = 999
+               Invoke(f, "tgj")
+               Assert.Equal(80.0, CDbl(mh.TyokuYukaMenseki(1)), 4)
+           End Sub)
+    End Sub
+
     ' The quarter rule's side ratio: smaller over larger side, cut to 0.01; 0.5 or more passes.
     <Fact>
     Public Sub QuarterSideRatioPassesFromHalf()
