@@ -354,6 +354,21 @@ Public Class DrawingTests
            End Sub)
     End Sub
 
+    ' tiu: a click inside a triangle at the height of its middle corner picks the triangle.
+    <Fact>
+    Public Sub TrianglePickedAtItsMiddleCornerHeight()
+        Ui(Sub()
+               Dim f = Floor1()
+               CheckTests.Row(5, 0, 0, 80, 50, 1, 1) : CheckTests.Row(5, 80, 50, 100, 100, 1, 1) : CheckTests.Row(5, 100, 100, 0, 0, 1, 1)
+               ' Stored with the current room name and floor attributes, which a pick reads back.
+               For i = 1 To 3 : mh.CadData(i, 5) = mh.Situmei : mh.CadData(i, 14) = mh.SitumeiHyoji : mh.CadData(i, 15) = mh.YukaZokuSei : Next
+               mh.Kaku3Count = 1 : mh.WorkSentakuSyile = 0 : mh.WorkStyle = 6
+               SetField(f, "imq", 65.0) : SetField(f, "imr", 50.0)
+               Invoke(f, "tiu")
+               Assert.Equal(1, mh.SentakuKaku3Count)
+           End Sub)
+    End Sub
+
     <Fact>
     Public Sub ClickBesideAnAxisAddsNoSecondAxis()
         Ui(Sub()
