@@ -399,6 +399,24 @@ Public Class DrawingTests
            End Sub)
     End Sub
 
+    ' thf with no line drawn: the area points are still searched and the click snaps to one.
+    <Fact>
+    Public Sub SnapWithoutLinesFindsAnAreaPoint()
+        Ui(Sub()
+               Dim f = Floor1()
+               Dim gosa = mh.Gosa
+               mh.WorkSentakuSyile = 12 : mh.Gosa = 10 : SetField(f, "ina", 0)
+               mh.MensekiCount = 1 : mh.MensekiData(0, 0) = 1 : mh.MensekiData(0, 1) = 100 : mh.MensekiData(0, 2) = 200
+               f.一般表示ToolStripMenuItem.Checked = True
+               f.バックデータ表示ToolStripMenuItem.Checked = False : f.一般バックデータ表示ToolStripMenuItem.Checked = False
+               SetField(f, "imq", 103.0) : SetField(f, "imr", 198.0)
+               Invoke(f, "thf")
+               mh.MensekiCount = 0 : mh.Gosa = gosa
+               Assert.Equal(100.0, CDbl(GetField(f, "imq")))
+               Assert.Equal(200.0, CDbl(GetField(f, "imr")))
+           End Sub)
+    End Sub
+
     <Fact>
     Public Sub QuasiWallOverAWallIsRefusedOnlyWithOpenings()
         Ui(Sub()
