@@ -417,6 +417,19 @@ Public Class DrawingTests
            End Sub)
     End Sub
 
+    ' tin (floor stiffness, floor 1): a storey-2 floor edge and a polygon-floor edge stored after
+    ' it cross once.
+    <Fact>
+    Public Sub PolygonFloorEdgeCrossesAnEarlierFloorEdge()
+        Ui(Sub()
+               Dim f = Floor1()
+               CheckTests.Row(2, 0, 0, 100, 100, 2, 1) : CheckTests.Row(500, 0, 100, 100, 0, 2, 1)
+               SetField(f, "ina", 0)
+               Invoke(f, "tin")
+               Assert.Equal(1, CInt(GetField(f, "imu")))
+           End Sub)
+    End Sub
+
     <Fact>
     Public Sub QuasiWallOverAWallIsRefusedOnlyWithOpenings()
         Ui(Sub()
