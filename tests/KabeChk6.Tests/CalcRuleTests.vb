@@ -140,6 +140,14 @@ Public Class CalcRuleTests
            End Sub)
     End Sub
 
+    ' Clears the quarter-strip parts and the plans' extents; storey 1's plan runs 0..8000 in X.
+    Private Sub PlanOf8000InX()
+        For Each t As Array In {mh.JusikuBalMenseki, mh.MaxWidthX1, mh.MaxWidthX2, mh.MaxWidthY1, mh.MaxWidthY2}
+            Array.Clear(t, 0, t.Length)
+        Next
+        mh.MaxWidthX2(1) = 8000
+    End Sub
+
     ' tcj, a triangle's part in the low-X strip (quarter line x 2000 of 0..8000): corners (3000, 0),
     ' (0, 3000), (1900, 2000); its edges cross the line at y 1000 and 1818.2, so the part is
     ' (2000, 1000), (2000, 1818.2), (1900, 2000), (0, 3000): 0.9409 m², × 0.4 = 0.3763 -> 0.38.
@@ -148,10 +156,7 @@ Public Class CalcRuleTests
         Ui(Sub()
                Dim f = MainWindow()
                mh.LineCount = 0 : mh.Kaku3Count = 1
-               For Each t As Array In {mh.JusikuBalMenseki, mh.MaxWidthX1, mh.MaxWidthX2, mh.MaxWidthY1, mh.MaxWidthY2}
-                   Array.Clear(t, 0, t.Length)
-               Next
-               mh.MaxWidthX2(1) = 8000
+               PlanOf8000InX()
                For Each p In {({3000, 0}), ({0, 3000}), ({1900, 2000})}
                    CheckTests.Row(5, p(0), p(1), 0, 0, 1, 1)
                    mh.CadData(mh.LineCount, 5) = ma.ml.Text1()
@@ -168,10 +173,7 @@ Public Class CalcRuleTests
         Ui(Sub()
                Dim f = MainWindow()
                mh.LineCount = 0 : mh.Kaku4Count = 0 : mh.TakakuYukaCount = 1
-               For Each t As Array In {mh.JusikuBalMenseki, mh.MaxWidthX1, mh.MaxWidthX2, mh.MaxWidthY1, mh.MaxWidthY2}
-                   Array.Clear(t, 0, t.Length)
-               Next
-               mh.MaxWidthX2(1) = 8000
+               PlanOf8000InX()
                For Each p In {({0, 3000}), ({3000, 0}), ({1900, 2000})}
                    CheckTests.Row(500, p(0), p(1), 0, 0, 1, 1)
                    mh.CadData(mh.LineCount, 5) = ma.ml.ҹ()
@@ -189,10 +191,7 @@ Public Class CalcRuleTests
         Ui(Sub()
                Dim f = MainWindow()
                mh.LineCount = 0 : mh.Kaku4Count = 1 : mh.TakakuYukaCount = 0
-               For Each t As Array In {mh.JusikuBalMenseki, mh.MaxWidthX1, mh.MaxWidthX2, mh.MaxWidthY1, mh.MaxWidthY2}
-                   Array.Clear(t, 0, t.Length)
-               Next
-               mh.MaxWidthX2(1) = 8000
+               PlanOf8000InX()
                Dim xy(,) As Double = {{1000, 0, 3000, 0}, {3000, 0, 3000, 1000}, {3000, 1000, 1000, 1000}, {1000, 1000, 1000, 0}}
                For i = 0 To 3
                    CheckTests.Row(2, xy(i, 0), xy(i, 1), xy(i, 2), xy(i, 3), 1, 1)
