@@ -35,6 +35,19 @@ Partial Public Class maincad
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Deletes the lock this instance holds (mh.KanriPCname, while mh.HAYAIMONOGATI is True) before
+    ''' another is taken over, unless it is the lock of the file being loaded.
+    ''' </summary>
+    Private Sub 保持中の使用記録削除()
+        If mh.HAYAIMONOGATI And mh.KanriPCname <> mh.YomikomiFileName Then
+            If Dir(mh.KanriPCname, FileAttribute.Hidden) <> "" Then
+                SetAttr(mh.KanriPCname, FileAttribute.Normal)
+                IO.File.Delete(mh.KanriPCname)
+            End If
+        End If
+    End Sub
+
     Private Sub 最終PC情報読込()
         filedataREAD = False
         使用中ファイル読込()
@@ -951,13 +964,7 @@ ERRR_EXIT:
                                     MessageBoxIcon.Question,
                                     MessageBoxDefaultButton.Button2)
                         If FILE_READCHK = Windows.Forms.DialogResult.Yes Then
-                            If HAYAIMONOGATI = True And KanriPCname <> YomikomiFileName Then
-                                Parent_filename = Dir(KanriPCname, FileAttribute.Hidden)
-                                If Parent_filename <> "" Then
-                                    SetAttr(KanriPCname, FileAttribute.Normal)
-                                    File.Delete(KanriPCname)
-                                End If
-                            End If
+                            保持中の使用記録削除()
                             HAYAIMONOGATI = True
                             KanriPCname = YomikomiFileName
                         Else
@@ -976,13 +983,7 @@ ERRR_EXIT:
                         Else
                             GoTo Label_END
                         End If
-                        If HAYAIMONOGATI = True And KanriPCname <> YomikomiFileName Then
-                            Parent_filename = Dir(KanriPCname, FileAttribute.Hidden)
-                            If Parent_filename <> "" Then
-                                SetAttr(KanriPCname, FileAttribute.Normal)
-                                File.Delete(KanriPCname)
-                            End If
-                        End If
+                        保持中の使用記録削除()
                         HAYAIMONOGATI = False
                         KanriPCname = YomikomiFileName
                     End If

@@ -136,22 +136,12 @@ Partial Public Class maincad
 
                     If MessageBox.Show(ml.Load最終PC, ml.Load集合住宅名, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> DialogResult.Yes Then Exit Sub
                     If MessageBox.Show(ml.load2, ml.Load集合住宅名, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> DialogResult.Yes Then Exit Sub
-                    If mh.HAYAIMONOGATI = True And mh.KanriPCname <> mh.YomikomiFileName Then
-                        If Dir(mh.KanriPCname, FileAttribute.Hidden) <> "" Then
-                            SetAttr(mh.KanriPCname, FileAttribute.Normal)
-                            IO.File.Delete(mh.KanriPCname)
-                        End If
-                    End If
+                    保持中の使用記録削除()
                     mh.HAYAIMONOGATI = True
                     mh.KanriPCname = mh.YomikomiFileName
                 ElseIf Not mh.Hostname = Me.最終PC情報(0) Then
                     If MessageBox.Show(ml.Load最終PC1 & Me.最終PC情報(0) & ml.Load最終PC2, ml.ファイル読込Title, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.Yes Then Exit Sub
-                    If mh.HAYAIMONOGATI = True And mh.KanriPCname <> mh.YomikomiFileName Then
-                        If Dir(mh.KanriPCname, FileAttribute.Hidden) <> "" Then
-                            SetAttr(mh.KanriPCname, FileAttribute.Normal)
-                            IO.File.Delete(mh.KanriPCname)
-                        End If
-                    End If
+                    保持中の使用記録削除()
                     mh.HAYAIMONOGATI = False
                     mh.KanriPCname = mh.YomikomiFileName
                 End If

@@ -232,13 +232,7 @@ Partial Public Class maincad
                                   MessageBoxButtons.YesNo,
                                   MessageBoxIcon.Question,
                                   MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
-                                    If mh.HAYAIMONOGATI And mh.KanriPCname <> mh.YomikomiFileName Then
-                                        FileName1 = Dir(mh.KanriPCname, vbHidden)
-                                        If FileName1 <> "" Then
-                                            SetAttr(mh.KanriPCname, vbNormal)
-                                            File.Delete(mh.KanriPCname)
-                                        End If
-                                    End If
+                                    保持中の使用記録削除()
                                     mh.HAYAIMONOGATI = True
                                     mh.KanriPCname = mh.YomikomiFileName
                                 Else
@@ -282,13 +276,7 @@ Partial Public Class maincad
                                 ' Another PC's lock is left in place. HAYAIMONOGATI stays False,
                                 ' and every delete of KanriPCname is gated on that flag, so a lock
                                 ' this PC did not write is never removed.
-                                If mh.HAYAIMONOGATI And mh.KanriPCname <> mh.YomikomiFileName Then
-                                    FileName1 = Dir(mh.KanriPCname, vbHidden)
-                                    If FileName1 <> "" Then
-                                        SetAttr(mh.KanriPCname, vbNormal)
-                                        File.Delete(mh.KanriPCname)
-                                    End If
-                                End If
+                                保持中の使用記録削除()
                                 mh.HAYAIMONOGATI = False
                                 mh.KanriPCname = mh.YomikomiFileName
                             Else
