@@ -29,6 +29,7 @@ Partial Public Class maincad
         Dim Ns As New System.Drawing.StringFormat
         Pn.DashStyle = Drawing2D.DashStyle.Solid
 
+        Try
         If mh.CadData(ipj, 0) = 41 Then ' 画線状態？
             Pn.DashStyle = Drawing2D.DashStyle.Dash
 
@@ -351,6 +352,7 @@ JUChk1:
             ' The label font starts at 500 and shrinks the same way. For example, a scaleFactor of
             ' 0.08 gives 250.
             If mh.scaleFactor > 0.04 Then WF = Fix(WF * 0.04 / mh.scaleFactor)
+            Ft.Dispose()
             Ft = New System.Drawing.Font(ml.Ό(), WF, System.Drawing.FontStyle.Bold)
 
             ' Flipped only around the label; the flip right after DrawString restores the
@@ -363,6 +365,7 @@ JUChk1:
             iny.DrawString(KAsb, Ft, FS, mx1, my1)
 
             iny.ScaleTransform(1, -1)     ' 図面反転
+            Ft.Dispose()
             Ft = New System.Drawing.Font(ml.Ό(), WF, System.Drawing.FontStyle.Regular)
 
         ElseIf mh.CadData(ipj, 0) = 14 Then ' 構造用合板の面材等級表示
@@ -429,6 +432,7 @@ JUChk1:
             '' 文字の描画
             WF = 500
             If mh.scaleFactor > 0.04 Then WF = Fix(WF * 0.04 / mh.scaleFactor)
+            Ft.Dispose()
             Ft = New System.Drawing.Font(ml.Ό(), WF, System.Drawing.FontStyle.Bold)
 
             iny.ScaleTransform(1, -1)     ' 図面反転
@@ -439,6 +443,7 @@ JUChk1:
             iny.DrawString(KAsb, Ft, FS, mx1, my1)
 
             iny.ScaleTransform(1, -1)     ' 図面反転
+            Ft.Dispose()
             Ft = New System.Drawing.Font(ml.Ό(), WF, System.Drawing.FontStyle.Regular)
 
         ElseIf mh.CadData(ipj, 0) = 1 Then
@@ -674,6 +679,7 @@ WAChk1:
 
             WF = 220
             If mh.scaleFactor > 0.04 Then WF = Fix(WF * 0.04 / mh.scaleFactor)
+            Ft.Dispose()
             Ft = New System.Drawing.Font(ml.kty, WF, System.Drawing.FontStyle.Regular)
 
             ' Same pairing as the other flips: all Exit Sub checks for type 4 come before this, so
@@ -749,6 +755,11 @@ WAChk1:
             Next
             iny.DrawLine(Pn, Sx(1), Sx(2), Sx(3), Sx(4))
         End If
+        Finally
+            Ft.Dispose()
+            FS.Dispose()
+            Pn.Dispose()
+        End Try
 
     End Sub
 
