@@ -277,8 +277,10 @@ tjfLBL_99:
                     End If
                     myrect.Width = Int(Math.Abs(Val(mh.CadData(ix, 1)) - Val(mh.CadData(ix, 3)))) + 120
                     myrect.Height = Int(Math.Abs(Val(mh.CadData(ix, 2)) - Val(mh.CadData(ix, 4)))) + 120
+                    myBrush.Dispose()
                     myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 204, 255)))
                     iny.FillRectangle(myBrush, myrect)
+                    myPen.Dispose()
                     myPen = New Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
                     iny.DrawRectangle(myPen, myrect)
                     mh.WWxx1 = mh.CadData(ix, 1)
@@ -291,9 +293,13 @@ tjfLBL_99:
                 End If
             End If
         Next
+        myPen.Dispose()
+        myBrush.Dispose()
         Console.Beep()
         Exit Sub
 tjhLBL_01:
+        myPen.Dispose()
+        myBrush.Dispose()
         属性編集ToolStripMenuItem.Enabled = True
         mh.SentakuZumiChk = True
     End Sub
