@@ -178,7 +178,7 @@ Partial Public Class maincad
                         End If
                     Next i
 
-                    If c0 = c Then
+                    If c0 = c And c0 > 0 Then
                         ma.mh.ItijiTakakuYukaCount += 1
                         For p = 1 To ma.mh.LineCount
                             If ma.mh.CadData(p, 8) = ma.mh.Kaisu And ma.mh.CadData(p, 0) = 500 And ma.mh.CadData(p, 9) = kai Then
