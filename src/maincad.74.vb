@@ -309,6 +309,7 @@ kake_kanry:
                             ' Fill comes before the outline so the outline stays visible.
                             If 床入力時塗床表示ToolStripMenuItem.Checked = True Then
 
+                                bs.Dispose()
                                 If mh.CadData(i, 15) = 1 Then
                                     bs = New SolidBrush(ColorTranslator.FromOle(RGB(&HD7, &HD7, &HFF)))
                                 ElseIf mh.CadData(i, 15) = 2 Then
@@ -319,6 +320,7 @@ kake_kanry:
 
                                 g.FillRectangle(bs, rect)
                             End If
+                            pn.Dispose()
                             pn = New Pen(ColorTranslator.FromOle(RGB(&H33, 0, &HCC)))
                             g.DrawRectangle(pn, rect)
 
@@ -333,6 +335,7 @@ kake_kanry:
                                     ' mirrored.
                                     g.ScaleTransform(1.0!, -1.0!)  'Y方向反転
 
+                                    bs.Dispose()
                                     bs = New SolidBrush(ColorTranslator.FromOle(RGB(&H33, 0, &HCC)))
                                     HyoujiKey(1) = Int((Val(mh.wxx1) + Val(mh.wxx2)) / 2)  'centerX
                                     HyoujiKey(2) = Int((Val(mh.wyy1) + Val(mh.wyy2)) / 2)  'centerY
@@ -355,6 +358,10 @@ kake_kanry:
                 Next
             Next
         End If
+        bs.Dispose()
+        pn.Dispose()
+        sf.Dispose()
+        Font.Dispose()
     End Sub
 
 End Class
