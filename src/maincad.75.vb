@@ -114,6 +114,7 @@ Partial Public Class maincad
                             rct.Width = Int(Math.Abs(Val(ma.mh.wxx1) - Val(ma.mh.wxx2)))
                             rct.Height = Int(Math.Abs(Val(ma.mh.wyy1) - Val(ma.mh.wyy2)))
                             '塗りつぶし
+                            asb.Dispose()
                             asb = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 204, 255))) '塗り(FillRegionメソッドのため)
 
                             ' The fill goes first so the outline stays visible on top of it.
@@ -131,6 +132,7 @@ Partial Public Class maincad
                                     iny.ScaleTransform(1, -1) '上下反転
 
 
+                                    asb.Dispose()
                                     asb = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255))) '塗り(FillRegionメソッドのため)
 
 
@@ -162,6 +164,11 @@ Partial Public Class maincad
         Else
             'エラー不要
         End If
+
+        asb.Dispose()
+        apn.Dispose()
+        ife.Dispose()
+        strFormat.Dispose()
 
 
     End Sub
