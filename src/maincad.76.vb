@@ -66,6 +66,8 @@ Partial Public Class maincad
 
                         ' The brush chosen here also colours the type label, so the label takes
                         ' the colour of the zone's last matching line.
+                        sc.Dispose()
+                        sb.Dispose()
                         If mh.CadData(i, 7) = 5 Then
                             sc = New Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
                             sb = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255)))
@@ -224,6 +226,7 @@ Partial Public Class maincad
                         shu = Fix(shu * 0.04 / mh.scaleFactor)
                     End If
 
+                    drawFont.Dispose()
                     drawFont = New Font(ml.Font(), shu, FontStyle.Bold)
                     ' The label goes at the centre of the bounding box, not of the outline. Lines
                     ' (0,0)-(1000,0) and (1000,0)-(1000,2000) give a box of 0..1000 by 0..2000
@@ -253,6 +256,7 @@ Partial Public Class maincad
                             shu = Fix(shu * 0.04 / mh.scaleFactor)
                         End If
 
+                        drawFont.Dispose()
                         drawFont = New Font(ml.Font(), shu, FontStyle.Bold)
 
 
@@ -284,6 +288,8 @@ Partial Public Class maincad
 
 
                     If mh.CadData(i, 9) = repi And mh.CadData(i, 8) = mh.Kaisu And mh.CadData(i, 0) = 13 And mh.CadData(i, 7) = 5 Then
+                        sc.Dispose()
+                        sb.Dispose()
                         sc = New Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
                         sb = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255)))
                         ' In work mode 8 with the 床区画床剛性表示 item checked, these lines get width 140
@@ -415,6 +421,7 @@ Partial Public Class maincad
                         shu = Fix(shu * 0.04 / mh.scaleFactor)
                     End If
 
+                    drawFont.Dispose()
                     drawFont = New Font(ml.Font(), shu, FontStyle.Bold)
 
 
@@ -441,6 +448,7 @@ Partial Public Class maincad
                             shu = Fix(shu * 0.04 / mh.scaleFactor)
                         End If
 
+                        drawFont.Dispose()
                         drawFont = New Font(ml.Font(), shu, FontStyle.Bold)
 
                         txx = (Val(mh.wxx1) + Val(mh.wxx2)) / 2
@@ -459,5 +467,9 @@ Partial Public Class maincad
                 End If
             Next
         End If
+        sc.Dispose()
+        sb.Dispose()
+        drawFont.Dispose()
+        drawFormat.Dispose()
     End Sub
 End Class
