@@ -619,6 +619,7 @@ Partial Public Class maincad
                     If 床入力時塗床表示ToolStripMenuItem.Checked Then
                         ' Slope type 1 and type 2 each get their own tint. Any other value,
                         ' including 0 from an empty cell, uses the default pale fill.
+                        sBrush.Dispose()
                         If fWaterDistanse = 1 Then
                             sBrush = New SolidBrush(ColorTranslator.FromOle(RGB(215, 215, 255)))
                         ElseIf fWaterDistanse = 2 Then
@@ -632,6 +633,7 @@ Partial Public Class maincad
                     End If
                     ' RGB builds an OLE colour value, and FromOle reads it back with the same red,
                     ' green and blue. The outline and the room name share this colour.
+                    sPen.Dispose()
                     sPen = New Pen(ColorTranslator.FromOle(RGB(&H33, 0, &HCC)))
 
                     ' The outline is drawn whether or not the fill option is on.
@@ -647,6 +649,7 @@ Partial Public Class maincad
                             ' that restore still runs if measuring or drawing fails, and later
                             ' areas are not drawn mirrored.
                             iny.ScaleTransform(1, -1)
+                            sBrush.Dispose()
                             sBrush = New SolidBrush(ColorTranslator.FromOle(RGB(&H33, 0, &HCC)))
                             ' The measurement allows at most 3000 units of width, so a longer name
                             ' is measured as wrapped.
@@ -669,6 +672,10 @@ tly_not_KijiHantei:
             Next
         End If
 
+        sFont.Dispose()
+        sf.Dispose()
+        sBrush.Dispose()
+        sPen.Dispose()
     End Sub
 
 End Class
