@@ -639,6 +639,7 @@ Partial Public Class maincad
                     ' Must be recreated here, because B may still hold the magenta text brush set
                     ' at 606 for the previous room. Without this, every room after a named one
                     ' would be filled magenta.
+                    B.Dispose()
                     B = New SolidBrush(ColorTranslator.FromOle(RGB(255, 204, 255)))
                     ' Winding fill (non-zero rule) fills every area the outline encloses,
                     ' including overlapping parts of a self-crossing outline. Alternate would
@@ -665,6 +666,7 @@ Partial Public Class maincad
 
                         ' The text shares the edge colour. B is left holding this brush
                         ' afterwards, which 596 relies on replacing.
+                        B.Dispose()
                         B = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255)))
                         ' The width limit of 3000 makes longer names wrap onto more lines. The
                         ' height then grows and the centring below follows it.
@@ -700,6 +702,11 @@ OutOf:
             Next m
 
         End If
+
+        B.Dispose()
+        pen1.Dispose()
+        da.Dispose()
+        sf1.Dispose()
 
     End Sub
 
