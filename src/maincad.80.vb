@@ -72,7 +72,7 @@ Partial Public Class maincad
                     ' than 30 corners gets no fill, outline or label. b only has rows up to 30, so
                     ' raising this cap needs a larger b and another branch below.
                     If SonzaiflgY = 31 Then
-                        Exit Sub
+                        GoTo ExitDraw
                     End If
                     For j = 1 To 2
                         ' Val reads the leading number from the value's text and gives 0 when
@@ -101,7 +101,7 @@ Partial Public Class maincad
                         ' Same 30-corner cap as in the imz branch: a 31st matching row ends the
                         ' method with nothing drawn.
                         If SonzaiflgY = 31 Then
-                            Exit Sub
+                            GoTo ExitDraw
                         End If
                         For j = 1 To 2
                             ' Same conversion as in the imz branch: Val takes the leading number
@@ -686,7 +686,7 @@ Partial Public Class maincad
                 ' With the menu item unchecked, the method ends after the outline. The area is
                 ' still drawn but gets no label.
                 If 部屋名表示ToolStripMenuItem.Checked = False Then
-                    Exit Sub
+                    GoTo ExitDraw
                 End If
 
                 ' A value of 1 suppresses the label; any other value draws it. The value comes
@@ -702,6 +702,7 @@ Partial Public Class maincad
 
                     ' The label uses the same magenta as the outline. kb is replaced here, so the
                     ' fill brush is not used after this point.
+                    kb.Dispose()
                     kb = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255)))
                     ' 3000 is the maximum layout width given to MeasureString. The text is
                     ' measured with kt, the same font used to draw it.
@@ -719,6 +720,10 @@ Partial Public Class maincad
                 End If
             End If
         End If
+ExitDraw:
+        kt.Dispose()
+        kb.Dispose()
+        p2.Dispose()
     End Sub
 
 End Class
