@@ -151,13 +151,15 @@ Partial Public Class maincad
                     ' When the check is False, the area is filled by type. When it is True, the
                     ' area is outlined in red and its value is printed.
                     If mh.柱負担面積作図Chk = False Then
-                        ' Type 1 and type 2 each get their own fill colour. Any other value leaves
-                        ' TouchiBrush unchanged: the light cyan set at the start for the first
-                        ' group, or whatever brush the previous group left.
+                        ' Type 1 and type 2 each get their own fill colour. Any other value gets
+                        ' the light cyan default colour.
+                        TouchiBrush.Dispose()
                         If jsijF = 1 Then
                             TouchiBrush = New SolidBrush(ColorTranslator.FromOle(RGB(207, 255, 161)))
                         ElseIf jsijF = 2 Then
                             TouchiBrush = New SolidBrush(ColorTranslator.FromOle(RGB(144, 195, 246)))
+                        Else
+                            TouchiBrush = New SolidBrush(ColorTranslator.FromOle(RGB(245, 255, 255)))
                         End If
                         ' Winding fill covers the whole enclosed area, even where the corner order
                         ' makes the outline cross itself. Alternate fill would leave the
@@ -166,6 +168,7 @@ Partial Public Class maincad
                     Else
                         ' A fresh pen is made for each outlined group. The width of 50 is in the
                         ' same drawing units as the corner coordinates.
+                        GaikakuPen.Dispose()
                         GaikakuPen = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
                         GaikakuPen.Width = 50
                         iny.DrawPolygon(GaikakuPen, Points)
@@ -173,6 +176,7 @@ Partial Public Class maincad
                         ' the plan is drawn with Y reversed against text. This flip must be undone
                         ' by the one after DrawString; otherwise all later drawing stays flipped.
                         iny.ScaleTransform(1, -1)
+                        TouchiBrush.Dispose()
                         TouchiBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
                         ' The text is measured with the label font and a layout width of 3000. Its
                         ' size is used to centre the label on the point read from field 6.
@@ -199,5 +203,9 @@ J01:
 
         End If
 
+        TouchiBrush.Dispose()
+        GaikakuPen.Dispose()
+        sf1.Dispose()
+        gtf.Dispose()
     End Sub
 End Class
