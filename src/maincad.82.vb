@@ -24,11 +24,11 @@ Partial Public Class maincad
         ' 10, the size is Fix(10 / scaleFactor), which gives 125 at 0.08 and 25 at 0.4. At 0.04 or
         ' below, zero and negatives included, the size stays 250 and no division happens. Fix
         ' drops the fraction, so a factor above 10 yields size 0. Font does not accept a size of
-        ' 0, and no error handling is active yet at this point.
+        ' 0, so the size given to it is raised to at least 1.
         If mh.scaleFactor > 0.04 Then
             FSize2 = Fix(FSize2 * 0.04 / mh.scaleFactor)
         End If
-        [Ctype] = New System.Drawing.Font(ml.GetFontName(), FSize2, FontStyle.Regular)
+        [Ctype] = New System.Drawing.Font(ml.GetFontName(), Math.Max(1, FSize2), FontStyle.Regular)
         ' RGB builds an OLE colour value and FromOle turns it into a Color. This lighter shade
         ' fills the area, and the magenta pen below draws its outline.
         Dim sb1 As New SolidBrush(ColorTranslator.FromOle(RGB(255, 204, 255)))
@@ -68,7 +68,7 @@ Partial Public Class maincad
                     ' Ktag has rows 0 to 30, and corners go in rows 1 to 30. A 31st corner
                     ' therefore ends the method before anything is drawn. The outline is not cut
                     ' down to 30 corners; it is skipped entirely.
-                    If KosuP = 31 Then Exit Sub
+                    If KosuP = 31 Then [Ctype].Dispose() : sb1.Dispose() : myPen.Dispose() : s.Dispose() : Exit Sub
                     For KosuX = 1 To 2
                         ' Columns 1 and 2 are the corner's x and y. Val reads only the leading
                         ' number and gives 0 for text without one. Int then rounds down, so -2.5
@@ -89,7 +89,7 @@ Partial Public Class maincad
                         KosuP = KosuP + 1
                         ' Same limit as the other branch: a 31st matching row leaves the sub with
                         ' nothing drawn, so an area with more than 30 corners never appears.
-                        If KosuP = 31 Then Exit Sub
+                        If KosuP = 31 Then [Ctype].Dispose() : sb1.Dispose() : myPen.Dispose() : s.Dispose() : Exit Sub
                         For KosuX = 1 To 2
                             ' Same conversion as in the inpData branch: column 1 is x, column 2 is
                             ' y, each rounded down to a whole unit.
@@ -659,7 +659,7 @@ Partial Public Class maincad
                 cadGraphics.DrawPolygon(myPen, points) ' 描画する
 
                 '文字
-                cadGraphics.ScaleTransform(1, -1) : sb1 = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255))) 'Magenta
+                cadGraphics.ScaleTransform(1, -1) : sb1.Dispose() : sb1 = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255))) 'Magenta
                 ' The transform has just been flipped vertically so the text comes out upright.
                 ' The 3000 is the layout width given to MeasureString, so text wider than that is
                 ' measured as wrapped lines.
@@ -685,5 +685,9 @@ Partial Public Class maincad
 
         End If
 
+        [Ctype].Dispose()
+        sb1.Dispose()
+        myPen.Dispose()
+        s.Dispose()
     End Sub
 End Class
