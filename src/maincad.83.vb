@@ -38,6 +38,7 @@ Partial Public Class maincad
                 For linei = 1 To mh.LineCount
                     If mh.YukaKukakuHoko = 1 And mh.CadData(linei, 9) = yukai _
                                And mh.CadData(linei, 8) = mh.Kaisu And mh.CadData(linei, 0) = 14 And mh.CadData(linei, 6) = 1 Then
+                        Pen1.Dispose() : SolidBrush1.Dispose()
                         ' Column 7 equal to 5 forces both the line and the label to magenta,
                         ' overriding the checks below.
                         If mh.CadData(linei, 7) = 5 Then
@@ -114,6 +115,7 @@ Partial Public Class maincad
 
                     ElseIf mh.YukaKukakuHoko = 2 And mh.CadData(linei, 9) = yukai _
                                And mh.CadData(linei, 8) = mh.Kaisu And mh.CadData(linei, 0) = 14 And mh.CadData(linei, 6) = 2 Then
+                        Pen1.Dispose() : SolidBrush1.Dispose()
                         ' Same rules as the column 6 = 1 branch, but the normal line and label
                         ' colour is green instead of blue.
                         If mh.CadData(linei, 7) = 5 Then
@@ -179,6 +181,7 @@ Partial Public Class maincad
                     If mh.scaleFactor > 0.04 Then
                         FontSize = Fix(FontSize * 0.04 / mh.scaleFactor)
                     End If
+                    ftn.Dispose()
                     ftn = New Font(ml.Ό, FontSize, FontStyle.Bold)
 
                     ' The label anchor is the floored midpoint of the zone's bounding box, not the
@@ -209,6 +212,7 @@ Partial Public Class maincad
                 For linei = 1 To mh.LineCount
                     If mh.YukaKukakuHoko = 1 And mh.CadData(linei, 9) = yukai _
                                And mh.CadData(linei, 8) = mh.Kaisu And mh.CadData(linei, 0) = 14 And mh.CadData(linei, 6) = 1 And mh.CadData(linei, 7) = 5 Then
+                        Pen1.Dispose() : SolidBrush1.Dispose()
                         Pen1 = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255))) 'ΓόtμCΚΝ
                         SolidBrush1 = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
 
@@ -246,6 +250,7 @@ Partial Public Class maincad
 
                     ElseIf mh.YukaKukakuHoko = 2 And mh.CadData(linei, 9) = yukai _
                                And mh.CadData(linei, 8) = mh.Kaisu And mh.CadData(linei, 0) = 14 And mh.CadData(linei, 6) = 2 And mh.CadData(linei, 7) = 5 Then
+                        Pen1.Dispose() : SolidBrush1.Dispose()
 
                         Pen1 = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255))) 'ΓόtμCΚΝ('FFλ)
                         SolidBrush1 = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
@@ -293,6 +298,7 @@ Partial Public Class maincad
                     If mh.scaleFactor > 0.04 Then
                         FontSize = Fix(FontSize * 0.04 / mh.scaleFactor)
                     End If
+                    ftn.Dispose()
                     ftn = New Font(ml.Ό, FontSize, FontStyle.Bold)
 
                     ishu(1) = Int((Val(mh.wxx1) + Val(mh.wxx2)) / 2)
@@ -305,6 +311,7 @@ Partial Public Class maincad
                 End If
             Next
         End If
+        Pen1.Dispose() : SolidBrush1.Dispose() : ftn.Dispose()
 
 
     End Sub
