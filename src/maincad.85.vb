@@ -126,6 +126,7 @@ Partial Public Class maincad
 
                             ' The fill colour and the label follow column 5 of the fourth line
                             ' only.
+                            bu1.Dispose()
                             If mh.CadData(i, 5) = 1 Then
                                 bu1 = New SolidBrush(ColorTranslator.FromOle(RGB(255, 255, 235)))
                             Else
@@ -137,7 +138,9 @@ Partial Public Class maincad
                                 Me.iny.FillRectangle(bu1, r1)
                             End If
 
+                            bu1.Dispose()
                             bu1 = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                            hdn1.Dispose()
                             hdn1 = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
                             Me.iny.DrawRectangle(hdn1, r1)
 
@@ -205,6 +208,8 @@ Partial Public Class maincad
                             pnts(1) = New Point(kaku3X(1), kaku3Y(1))
                             pnts(2) = New Point(kaku3X(2), kaku3Y(2))
 
+                            hdn1.Dispose()
+                            bu1.Dispose()
                             If mh.CadData(j, 5) = 1 Then
                                 hdn1 = New Pen(ColorTranslator.FromOle(RGB(255, 255, 235)))
                                 bu1 = New SolidBrush(ColorTranslator.FromOle(RGB(255, 255, 235)))
@@ -216,6 +221,7 @@ Partial Public Class maincad
                             ' item.
                             Me.iny.FillPolygon(bu1, pnts, FillMode.Winding)
 
+                            hdn1.Dispose()
                             hdn1 = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
                             Me.iny.DrawPolygon(hdn1, pnts)
 
@@ -223,6 +229,7 @@ Partial Public Class maincad
                                 strr = ml.ҹ()
                                 Me.iny.ScaleTransform(1, -1)
 
+                                bu1.Dispose()
                                 bu1 = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
 
                                 ' The label goes at the mean of the three vertices. For example,
@@ -241,6 +248,10 @@ Partial Public Class maincad
                 Next
             Next
         End If
+        hdn1.Dispose()
+        bu1.Dispose()
+        ssf.Dispose()
+        Fnt.Dispose()
     End Sub
 
     ''' <summary>
@@ -255,6 +266,7 @@ Partial Public Class maincad
         dpn = New Pen(ColorTranslator.FromOle(RGB(100, 100, 100)))
 
         If mh.LineCount = 0 Then
+            dpn.Dispose()
             Exit Sub
         End If
 
@@ -270,6 +282,7 @@ Partial Public Class maincad
                 Me.iny.DrawLine(dpn, line3(1), line3(2), line3(3), line3(4))
             End If
         Next
+        dpn.Dispose()
     End Sub
     ''' <summary>
     ''' Draws the wall lines (type 11) of the current storey in red, 60 units wide.
@@ -284,6 +297,7 @@ Partial Public Class maincad
         dpn.Width = 60
 
         If mh.LineCount <= 0 Then
+            dpn.Dispose()
             Exit Sub
         End If
 
@@ -296,6 +310,7 @@ Partial Public Class maincad
                 Me.iny.DrawLine(dpn, line3(1), line3(2), line3(3), line3(4))
             End If
         Next
+        dpn.Dispose()
     End Sub
 
     ''' <summary>
@@ -311,6 +326,7 @@ Partial Public Class maincad
         dpn.Width = 40
 
         If mh.LineCount <= 0 Then
+            dpn.Dispose()
             Exit Sub
         End If
 
@@ -323,6 +339,7 @@ Partial Public Class maincad
                 Me.iny.DrawLine(dpn, line3(1), line3(2), line3(3), line3(4))
             End If
         Next
+        dpn.Dispose()
     End Sub
     ''' <summary>
     ''' Draws the wall lines of the current storey in white.
@@ -341,6 +358,7 @@ Partial Public Class maincad
         End If
 
         If mh.LineCount <= 0 Then
+            dpn.Dispose()
             Exit Sub
         End If
 
@@ -353,6 +371,7 @@ Partial Public Class maincad
                 Me.iny.DrawLine(dpn, line3(1), line3(2), line3(3), line3(4))
             End If
         Next
+        dpn.Dispose()
     End Sub
 
     Private Sub tnf()
@@ -377,6 +396,7 @@ Partial Public Class maincad
 
 
         If mh.LineCount <= 0 Then
+            dpn.Dispose()
             Exit Sub
         End If
 
@@ -389,5 +409,6 @@ Partial Public Class maincad
                 Me.iny.DrawLine(dpn, line3(1), line3(2), line3(3), line3(4))
             End If
         Next
+        dpn.Dispose()
     End Sub
 End Class
