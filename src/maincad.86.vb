@@ -28,6 +28,7 @@ Partial Public Class maincad
 
 
         If mh.NanameSinCount <= 0 Then
+            ReleaseDrawTools(inPen, inBrush, inFont, popFormat)
             Exit Sub
         End If
         ' Lines are numbered from 1 in the order of NanameSinData. Each label is centred on its
@@ -55,6 +56,7 @@ Partial Public Class maincad
             iny.DrawString(inStr, inFont, inBrush, ipx, ipy)
             iny.ScaleTransform(1, -1)
         Next
+        ReleaseDrawTools(inPen, inBrush, inFont, popFormat)
 
     End Sub
 #Enable Warning BC42105 ' 関数はすべてのコード パスの値を返しません
@@ -82,11 +84,13 @@ Partial Public Class maincad
 
         ReDim inBuff(4)
         If Radio太陽Ｐ.Checked Then
+            ReleaseDrawTools(inPen, inBrush, inFont, soloPopFormat)
             Exit Sub
         End If
         ' A floor area is drawn only once four matching lines are found. An area with fewer
         ' matching lines draws nothing, and any lines after the fourth are ignored.
         If mh.LineCount <= 0 Or mh.Kaku4Count <= 0 Then
+            ReleaseDrawTools(inPen, inBrush, inFont, soloPopFormat)
             Exit Sub
         End If
         For y = 1 To mh.Kaku4Count
@@ -167,10 +171,12 @@ Partial Public Class maincad
                             ' The label value comes from column 5 of the fourth matching line.
                             ipi = Format(mh.CadData(x, 5), ml.lmt())
                             If 床入力時塗床表示ToolStripMenuItem.Checked Then
+                                inBrush.Dispose()
                                 inBrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(245, 255, 255)))
                                 iny.FillRectangle(inBrush, ipRec)
                             Else
 
+                                inPen.Dispose()
                                 inPen = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0)))
                                 inPen.DashStyle = System.Drawing.Drawing2D.DashStyle.Dash
                                 inPen.Width = 30
@@ -179,12 +185,14 @@ Partial Public Class maincad
                                 iny.DrawLine(inPen, inBuff(1), inBuff(2), inBuff(3), inBuff(4))
                                 iny.DrawLine(inPen, inBuff(1), inBuff(4), inBuff(3), inBuff(2))
                             End If
+                            inPen.Dispose()
                             inPen = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0)))
                             inPen.DashStyle = Drawing2D.DashStyle.Solid
                             inPen.Width = 30
                             iny.DrawRectangle(inPen, ipRec)
                             iny.ScaleTransform(1, -1)
 
+                            inBrush.Dispose()
                             inBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
 
                             ipi = ml.oux() + ipi
@@ -202,7 +210,15 @@ Partial Public Class maincad
                 End If
             Next x
         Next y
+        ReleaseDrawTools(inPen, inBrush, inFont, soloPopFormat)
         Exit Sub
+    End Sub
+
+    Private Sub ReleaseDrawTools(ByVal p As System.Drawing.Pen, ByVal b As Brush, ByVal f As Font, ByVal sf As StringFormat)
+        p.Dispose()
+        b.Dispose()
+        f.Dispose()
+        sf.Dispose()
     End Sub
 
 End Class
