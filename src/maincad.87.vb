@@ -99,9 +99,11 @@ Partial Public Class maincad
                                     intPosition(4) = Int(Val(ma.mh.wyy2))
 
                                     If 床入力時塗床表示ToolStripMenuItem.Checked = True Then
+                                        pBrush.Dispose()
                                         pBrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(235, 255, 220)))
                                         myG.FillRectangle(pBrush, DrawRec)
                                     Else
+                                        pPen.Dispose()
                                         pPen = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(4, 124, 32)))
                                         pPen.DashStyle = Drawing.Drawing2D.DashStyle.Dash
                                         pPen.Width = 30
@@ -109,6 +111,7 @@ Partial Public Class maincad
                                         myG.DrawLine(pPen, intPosition(1), intPosition(2), intPosition(3), intPosition(4))
                                         myG.DrawLine(pPen, intPosition(1), intPosition(4), intPosition(3), intPosition(2))
                                     End If
+                                    pPen.Dispose()
                                     pPen = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(4, 124, 32)))
                                     pPen.DashStyle = Drawing.Drawing2D.DashStyle.Solid
                                     pPen.Width = 30
@@ -119,6 +122,7 @@ Partial Public Class maincad
                                     ' or every later drawing is mirrored.
                                     myG.ScaleTransform(1, -1)
 
+                                    pBrush.Dispose()
                                     pBrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(4, 124, 32)))
                                     myCmt = ma.ml.ouw
 
@@ -145,6 +149,11 @@ Partial Public Class maincad
             Next
 
         End If
+
+        pPen.Dispose()
+        pBrush.Dispose()
+        strFont.Dispose()
+        format.Dispose()
 
     End Sub
 
@@ -176,6 +185,7 @@ Partial Public Class maincad
                     ' other wall line is drawn solid blue.
                     If (ma.mh.CadData(I, 0) = 2 Or ma.mh.CadData(I, 0) = 5 Or ma.mh.CadData(I, 0) = 500) And strMemo <> ma.ml.ҹ Then
 
+                        pPen.Dispose()
                         pPen = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                         pPen.DashStyle = Drawing.Drawing2D.DashStyle.Solid
 
@@ -187,6 +197,7 @@ Partial Public Class maincad
                         Next
                         myG.DrawLine(pPen, intPosition(1), intPosition(2), intPosition(3), intPosition(4))
                     ElseIf (ma.mh.CadData(I, 0) = 2 Or ma.mh.CadData(I, 0) = 5 Or ma.mh.CadData(I, 0) = 500) And strMemo = ma.ml.ҹ Then
+                        pPen.Dispose()
                         pPen = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(100, 100, 100)))
                         pPen.DashStyle = Drawing.Drawing2D.DashStyle.Dot
 
@@ -201,6 +212,7 @@ Partial Public Class maincad
 
                     ' In mode 4, every wall kind is drawn thick and grey, whatever its note.
                     If ma.mh.CadData(I, 0) = 2 Or ma.mh.CadData(I, 0) = 5 Or ma.mh.CadData(I, 0) = 500 Then
+                        pPen.Dispose()
                         pPen = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(100, 100, 100)))
                         pPen.Width = 50
                         pPen.DashStyle = Drawing.Drawing2D.DashStyle.Solid
@@ -214,6 +226,7 @@ Partial Public Class maincad
 
                 Else
                     If ma.mh.CadData(I, 0) = 2 Or ma.mh.CadData(I, 0) = 5 Or ma.mh.CadData(I, 0) = 500 Then
+                        pPen.Dispose()
                         pPen = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                         pPen.DashStyle = Drawing.Drawing2D.DashStyle.Solid
 
@@ -229,6 +242,7 @@ Partial Public Class maincad
 
             End If
         Next
+        pPen.Dispose()
     End Sub
 
 
