@@ -35,7 +35,10 @@ Partial Public Class maincad
         fsrt = New Drawing.StringFormat
 
         ' Nothing is drawn without lines. The font and StringFormat are created before this check.
-        If ma.mh.LineCount = 0 Then Exit Sub
+        If ma.mh.LineCount = 0 Then
+            f.Dispose() : fsrt.Dispose() : myPen.Dispose() : myBrush.Dispose()
+            Exit Sub
+        End If
 
         ' On any floor but 1, the floor held in wkaisu is drawn first, underneath the selected
         ' floor.
@@ -68,6 +71,7 @@ Partial Public Class maincad
 
                         ' On the lower floor, rows that differ from ҹ() are grey and the rest
                         ' purple. The selected floor below draws only the rows that differ.
+                        myPen.Dispose()
                         If (KOsrt <> ma.ml.ҹ()) Then
 
                             myPen = New System.Drawing.Pen _
@@ -94,6 +98,7 @@ Partial Public Class maincad
 
             '色々な可変ブロックを描く
 
+            myBrush.Dispose()
             myBrush = New System.Drawing.SolidBrush _
                 (System.Drawing.ColorTranslator.FromOle(RGB(153, 0, 204)))
             ' Lower-floor labels start purple. The type-10 passes below replace this brush.
@@ -325,6 +330,7 @@ Partial Public Class maincad
                     ' Type-10 rows are drawn as 40-wide bands, green when column 15 is 1 and red
                     ' otherwise. Unlike the other types, they have no KOsrt test.
                     If ma.mh.CadData(i, 0) = 10 Then
+                        myPen.Dispose()
 
                         If ma.mh.CadData(i, 15) = 1 Then
                             myPen = New System.Drawing.Pen _
@@ -385,6 +391,7 @@ Partial Public Class maincad
                                     ' The brush colour and text follow column 15 of the fourth
                                     ' matching row. The brush is set before the menu check, so it
                                     ' stays changed even when no label is drawn.
+                                    myBrush.Dispose()
                                     If ma.mh.CadData(i, 15) = 1 Then
                                         myBrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(4, 124, 32)))
                                         ipi = ma.ml.mrc()
@@ -432,6 +439,7 @@ Partial Public Class maincad
                                     imh(3, 1) = ma.mh.CadData(i, 2)
                                 End If
                                 'ブロックの絵を書く
+                                myBrush.Dispose()
                                 If ma.mh.CadData(i, 15) = 1 Then
                                     myBrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(4, 124, 32)))
                                     ipi = ma.ml.mrc()
@@ -462,10 +470,14 @@ Partial Public Class maincad
 
             ' With Kaisu 4, the routine ends after the lower floor, so the selected floor itself
             ' is not drawn.
-            If ma.mh.Kaisu = 4 Then Exit Sub
+            If ma.mh.Kaisu = 4 Then
+                f.Dispose() : fsrt.Dispose() : myPen.Dispose() : myBrush.Dispose()
+                Exit Sub
+            End If
         End If
 
         'ここでは選択された階の描画をする
+        myPen.Dispose()
         myPen = New System.Drawing.Pen _
                 (System.Drawing.ColorTranslator.FromOle(RGB(0, 128, 128)))
         ' The selected floor is drawn 50 wide in teal, over the lower floor's 1-wide lines.
@@ -495,6 +507,7 @@ Partial Public Class maincad
         Next
         ' Lower-floor labels draw fixed text from ҹ(), mrc() or nrj(). Labels on the selected
         ' floor draw the column 5 text instead.
+        myBrush.Dispose()
         myBrush = New System.Drawing.SolidBrush _
                 (System.Drawing.ColorTranslator.FromOle(RGB(0, 128, 128)))
         If ma.mh.Kaku4Count > 0 Then
@@ -713,6 +726,7 @@ Partial Public Class maincad
                 Next '* i
             Next
         End If
+        f.Dispose() : fsrt.Dispose() : myPen.Dispose() : myBrush.Dispose()
 
     End Sub
 
