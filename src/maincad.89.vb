@@ -3,7 +3,7 @@ Imports KabeChk6.ma
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
     Private Sub tny()
-        Dim pn As New Pen(ColorTranslator.FromOle(RGB(0, 208, 0)))
+        Using pn As New Pen(ColorTranslator.FromOle(RGB(0, 208, 0)))
         Dim p(4) As Integer
         Dim i, j As Integer
         ' Highlights are drawn only on passes below 2.
@@ -21,6 +21,7 @@ Partial Public Class maincad
                 iny.DrawLine(pn, p(1), p(2), p(3), p(4))
             End If
         Next
+        End Using
     End Sub
     Private Sub tnz()
         Dim pn As New Pen(ColorTranslator.FromOle(RGB(&H33, &H99, &HFF)))
@@ -73,8 +74,9 @@ Partial Public Class maincad
                         iny.ScaleTransform(1, -1)
                         nm = Int(mh.DxfData1(i, 3))
                         If mh.scaleFactor > 0.04 Then
-                            nm = Fix(nm * 0.04 / mh.scaleFactor)
+                            nm = Max(1, Fix(nm * 0.04 / mh.scaleFactor))
                         End If
+                        fn.Dispose()
                         fn = New Font(ml.kty, nm, FontStyle.Regular)
                         ss = mh.DxfData1(i, 6)
                         For j = 1 To 2
@@ -118,8 +120,9 @@ Partial Public Class maincad
                         iny.ScaleTransform(1, -1)
                         nm = mh.DxfData2(i, 3)
                         If mh.scaleFactor > 0.04 Then
-                            nm = Fix(nm * 0.04 / mh.scaleFactor)
+                            nm = Max(1, Fix(nm * 0.04 / mh.scaleFactor))
                         End If
+                        fn.Dispose()
                         fn = New Font(ml.kty, nm, FontStyle.Regular)
                         ss = mh.DxfData2(i, 6)
                         For j = 1 To 2
@@ -156,8 +159,9 @@ Partial Public Class maincad
                         iny.ScaleTransform(1, -1)
                         nm = mh.DxfData3(i, 3)
                         If mh.scaleFactor > 0.04 Then
-                            nm = Fix(nm * 0.04 / mh.scaleFactor)
+                            nm = Max(1, Fix(nm * 0.04 / mh.scaleFactor))
                         End If
+                        fn.Dispose()
                         fn = New Font(ml.kty, nm, FontStyle.Regular)
                         ss = mh.DxfData3(i, 6)
                         For j = 1 To 2
@@ -173,6 +177,10 @@ Partial Public Class maincad
             End If
 
         End If
+        fn.Dispose()
+        fmt.Dispose()
+        sb.Dispose()
+        pn.Dispose()
        
     End Sub
 
