@@ -41,6 +41,7 @@ Partial Public Class maincad
                 For i = 1 To mh.DxfData1count
                     ' Column 6 picks the line type (0 to 4). Any other value keeps the pen's style
                     ' from the previous entity.
+                    If mh.DxfData1(i, 0) <> 3 Then
                     If mh.DxfData1(i, 6) = 0 Then
                         b.DashStyle = Drawing2D.DashStyle.Solid
                     End If
@@ -55,6 +56,7 @@ Partial Public Class maincad
                     End If
                     If mh.DxfData1(i, 6) = 4 Then
                         b.DashStyle = Drawing2D.DashStyle.DashDotDot
+                    End If
                     End If
                     ' Column 0 is the entity kind: 1 is a line (columns 1-4 are the endpoints), 2
                     ' is a circle (columns 1-2 the centre, 3 the radius), and 3 is text.
@@ -82,8 +84,9 @@ Partial Public Class maincad
                         ' default size.
                         k = mh.DxfData1(i, 3)
                         If mh.scaleFactor > 0.04 Then
-                            k = Fix(k * 0.04 / mh.scaleFactor)
+                            k = Math.Max(1, Fix(k * 0.04 / mh.scaleFactor))
                         End If
+                        x.Dispose()
                         x = New System.Drawing.Font(ml.kty, k, FontStyle.Regular)
                         ' For text entities, column 6 holds the string itself.
                         memo = mh.DxfData1(i, 6)
@@ -107,6 +110,7 @@ Partial Public Class maincad
         ElseIf nn = 2 Then
             If mh.DxfData2count > 0 Then
                 For i = 1 To mh.DxfData2count
+                    If mh.DxfData2(i, 0) <> 3 Then
                     If mh.DxfData2(i, 6) = 0 Then
                         b.DashStyle = Drawing2D.DashStyle.Solid
                     End If
@@ -121,6 +125,7 @@ Partial Public Class maincad
                     End If
                     If mh.DxfData2(i, 6) = 4 Then
                         b.DashStyle = Drawing2D.DashStyle.DashDotDot
+                    End If
                     End If
                     If mh.DxfData2(i, 0) = 1 Then
                         For j = 1 To 4
@@ -137,8 +142,9 @@ Partial Public Class maincad
                         iny.ScaleTransform(1.0F, -1.0F)
                         k = mh.DxfData2(i, 3)
                         If mh.scaleFactor > 0.04 Then
-                            k = Fix(k * 0.04 / mh.scaleFactor)
+                            k = Math.Max(1, Fix(k * 0.04 / mh.scaleFactor))
                         End If
+                        x.Dispose()
                         x = New System.Drawing.Font(ml.kty, k, FontStyle.Regular)
                         memo = mh.DxfData2(i, 6)
                         For j = 1 To 2
@@ -157,6 +163,7 @@ Partial Public Class maincad
         ElseIf nn = 3 Then
             If mh.DxfData3count > 0 Then
                 For i = 1 To mh.DxfData3count
+                    If mh.DxfData3(i, 0) <> 3 Then
                     If mh.DxfData3(i, 6) = 0 Then
                         b.DashStyle = Drawing2D.DashStyle.Solid
                     End If
@@ -171,6 +178,7 @@ Partial Public Class maincad
                     End If
                     If mh.DxfData3(i, 6) = 4 Then
                         b.DashStyle = Drawing2D.DashStyle.DashDotDot
+                    End If
                     End If
                     If mh.DxfData3(i, 0) = 1 Then
                         For j = 1 To 4
@@ -187,8 +195,9 @@ Partial Public Class maincad
                         iny.ScaleTransform(1.0F, -1.0F)
                         k = mh.DxfData3(i, 3)
                         If mh.scaleFactor > 0.04 Then
-                            k = Fix(k * 0.04 / mh.scaleFactor)
+                            k = Math.Max(1, Fix(k * 0.04 / mh.scaleFactor))
                         End If
+                        x.Dispose()
                         x = New System.Drawing.Font(ml.kty, k, FontStyle.Regular)
                         memo = mh.DxfData3(i, 6)
                         For j = 1 To 2
@@ -205,6 +214,7 @@ Partial Public Class maincad
                 Next
             End If
         End If
+        x.Dispose()
 
     End Sub
     ''' <summary>
@@ -225,11 +235,13 @@ Partial Public Class maincad
                         ' where column 15 is 1, red otherwise.
                         If mh.KeisanHoho = 11 And mh.建物重量選択Chk Then
                             If mh.CadData(i, 15) = 1 Then
+                                hpen.Dispose()
                                 hpen = New Drawing.Pen(ColorTranslator.FromOle(RGB(4, 124, 32)))  'GREEN
                                 hpen.DashStyle = Drawing.Drawing2D.DashStyle.Dash
                                 hpen.Width = 30
 
                             Else
+                                hpen.Dispose()
                                 hpen = New Drawing.Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))  'RED
                                 hpen.DashStyle = Drawing.Drawing2D.DashStyle.Dash
                                 hpen.Width = 30
@@ -240,6 +252,7 @@ Partial Public Class maincad
                             Next
                             iny.DrawLine(hpen, cor(1), cor(2), cor(3), cor(4))
                         ElseIf mh.CadData(i, 15) <> 1 Then
+                            hpen.Dispose()
                             hpen = New Drawing.Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))  'RED
                             hpen.DashStyle = Drawing.Drawing2D.DashStyle.Dash
                             hpen.Width = 30
@@ -252,6 +265,7 @@ Partial Public Class maincad
                 End If
             Next
         End If
+        hpen.Dispose()
     End Sub
 
 End Class
