@@ -38,7 +38,12 @@ Partial Public Class maincad
 
         ' kSn is worked out before this check, and nothing is drawn while room names are switched
         ' off.
-        If 部屋名表示ToolStripMenuItem.Checked = False Then Exit Sub
+        If 部屋名表示ToolStripMenuItem.Checked = False Then
+            fnt.Dispose()
+            brs.Dispose()
+            sHndl.Dispose()
+            Exit Sub
+        End If
 
 
         If ma.mh.LineCount > 0 And ma.mh.Kaku4Count > 0 Then
@@ -154,7 +159,7 @@ Partial Public Class maincad
         If ma.mh.LineCount > 0 And ma.mh.TakakuYukaCount > 0 Then
             For j = 1 To ma.mh.TakakuYukaCount
                 For i = 1 To ma.mh.LineCount
-                    If ma.mh.CadData(i, 9) = j And ma.mh.CadData(i, 8) = ma.mh.Kaisu And ma.mh.CadData(i, 0) = 500 Then
+                    If ma.mh.CadData(i, 9) = j And ma.mh.CadData(i, 8) = kSn And ma.mh.CadData(i, 0) = 500 Then
                         waku = ""
                         If Val(ma.mh.CadData(i, 5)) = 0 Then
                             waku = ma.mh.CadData(i, 5)
@@ -186,6 +191,9 @@ Partial Public Class maincad
             Next j
         End If
 
+        fnt.Dispose()
+        brs.Dispose()
+        sHndl.Dispose()
 
     End Sub
 
@@ -196,7 +204,10 @@ Partial Public Class maincad
 
         ReDim kosu(4)
 
-        If ma.mh.LineCount = 0 Then Exit Sub  '2012.09.26
+        If ma.mh.LineCount = 0 Then  '2012.09.26
+            map.Dispose()
+            Exit Sub
+        End If
         ' Every line of kind 2, 5 or 500 is drawn, on any floor.
         For i = 1 To ma.mh.LineCount
             If ma.mh.CadData(i, 0) = 2 Or ma.mh.CadData(i, 0) = 5 Or ma.mh.CadData(i, 0) = 500 Then
@@ -207,6 +218,7 @@ Partial Public Class maincad
                 iny.DrawLine(map, kosu(1), kosu(2), kosu(3), kosu(4))
             End If
         Next i
+        map.Dispose()
     End Sub
 
 End Class
