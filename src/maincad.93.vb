@@ -303,6 +303,10 @@ Partial Public Class maincad
             End If
 
         End If
+        hfont.Dispose()
+        sf.Dispose()
+        sb.Dispose()
+        myPen.Dispose()
     End Sub
 #End Region
 End Class
