@@ -17,7 +17,7 @@ Partial Public Class maincad
         Dim kc(6) As Integer
 
         ' This check comes before any drawing, so timber-frame plans get no marks at all.
-        If Radio枠組壁工法.Checked = True Then Exit Sub
+        If Radio枠組壁工法.Checked = True Then p6.Dispose() : p7.Dispose() : Exit Sub
 
 
         '階数=2 捨て梁は描画しない
@@ -37,7 +37,7 @@ Partial Public Class maincad
                             kc(ic) = Int(Val(ma.mh.CadData(k, ic)))
                         Next
 
-                        p6 = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
+                        p6.Color = ColorTranslator.FromOle(RGB(255, 0, 0))
                         p6.Width = 40
 
                         ' Each cross is two diagonals 300 units across, drawn with a 40-wide pen.
@@ -55,7 +55,7 @@ Partial Public Class maincad
                             kc(ic) = Int(Val(ma.mh.CadData(k, ic)))
                         Next
 
-                        p6 = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
+                        p6.Color = ColorTranslator.FromOle(RGB(255, 0, 0))
                         p6.Width = 40
 
                         iny.DrawLine(p6, kc(1) - 150, kc(2) - 150, kc(1) + 150, kc(2) + 150)
@@ -67,7 +67,7 @@ Partial Public Class maincad
                             kc(ic) = Int(Val(ma.mh.CadData(k, ic)))
                         Next
 
-                        p6 = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
+                        p6.Color = ColorTranslator.FromOle(RGB(255, 0, 0))
                         p6.Width = 40
 
                         iny.DrawLine(p6, kc(1) - 150, kc(2) - 150, kc(1) + 150, kc(2) + 150)
@@ -97,7 +97,7 @@ Partial Public Class maincad
                                 kc(ic) = Int(Val(ma.mh.CadData(k, ic)))
                             Next
 
-                            p6 = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
+                            p6.Color = ColorTranslator.FromOle(RGB(255, 0, 0))
                             p6.Width = 40
 
                             iny.DrawLine(p6, kc(1) - 150, kc(2) - 150, kc(1) + 150, kc(2) + 150)
@@ -111,7 +111,7 @@ Partial Public Class maincad
                                 kc(ic) = Int(Val(ma.mh.CadData(k, ic)))
                             Next
 
-                            p6 = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
+                            p6.Color = ColorTranslator.FromOle(RGB(255, 0, 0))
                             p6.Width = 40
 
                             iny.DrawLine(p6, kc(1) - 150, kc(2) - 150, kc(1) + 150, kc(2) + 150)
@@ -123,7 +123,7 @@ Partial Public Class maincad
                                 kc(ic) = Int(Val(ma.mh.CadData(k, ic)))
                             Next
 
-                            p6 = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
+                            p6.Color = ColorTranslator.FromOle(RGB(255, 0, 0))
                             p6.Width = 40
 
                             iny.DrawLine(p6, kc(1) - 150, kc(2) - 150, kc(1) + 150, kc(2) + 150)
@@ -137,7 +137,7 @@ Partial Public Class maincad
                             For ic = 1 To 2    '捨て梁は幅を小さくする（柱に捨て梁が取り付かない場合、柱をオフセット領域とみなさない）
                                 kc(ic) = Int(Val(ma.mh.CadData(k, ic)))
                             Next
-                            p6 = New Pen(ColorTranslator.FromOle(RGB(100, 100, 100)))
+                            p6.Color = ColorTranslator.FromOle(RGB(100, 100, 100))
 
                             ' Type 8 records are circled whatever their column 8 holds, since this
                             ' test does not check the floor. The circle has radius 250 around the
@@ -206,7 +206,7 @@ Partial Public Class maincad
                                 kc(ic) = Int(Val(ma.mh.CadData(k, ic)))
                             Next
 
-                            p6 = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
+                            p6.Color = ColorTranslator.FromOle(RGB(255, 0, 0))
                             p6.Width = 40
 
                             iny.DrawLine(p6, kc(1) - 150, kc(2) - 150, kc(1) + 150, kc(2) + 150)
@@ -221,7 +221,7 @@ Partial Public Class maincad
                                 kc(ic) = Int(Val(ma.mh.CadData(k, ic)))
                             Next
 
-                            p6 = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
+                            p6.Color = ColorTranslator.FromOle(RGB(255, 0, 0))
                             p6.Width = 40
 
                             iny.DrawLine(p6, kc(1) - 150, kc(2) - 150, kc(1) + 150, kc(2) + 150)
@@ -233,7 +233,7 @@ Partial Public Class maincad
                                 kc(ic) = Int(Val(ma.mh.CadData(k, ic)))
                             Next
 
-                            p6 = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
+                            p6.Color = ColorTranslator.FromOle(RGB(255, 0, 0))
                             p6.Width = 40
 
                             iny.DrawLine(p6, kc(1) - 150, kc(2) - 150, kc(1) + 150, kc(2) + 150)
@@ -247,7 +247,7 @@ Partial Public Class maincad
                             For ic = 1 To 2    '捨て梁は幅を小さくする（柱に捨て梁が取り付かない場合、柱をオフセット領域とみなさない）
                                 kc(ic) = Int(Val(ma.mh.CadData(k, ic)))
                             Next
-                            p6 = New Pen(ColorTranslator.FromOle(RGB(100, 100, 100)))
+                            p6.Color = ColorTranslator.FromOle(RGB(100, 100, 100))
                             iny.DrawEllipse(p6, kc(1) - 250, kc(2) - 250, 500, 500)
 
                         End If
@@ -260,6 +260,9 @@ Partial Public Class maincad
             End If
 
         End If
+
+        p6.Dispose()
+        p7.Dispose()
 
     End Sub
 
