@@ -136,11 +136,13 @@ Partial Public Class maincad
                         mh.TyokkaZahyo(4) = mh.CadData(i, 2)
                         mh.TyokkaKabeHantei()
                     End If
+                    iP.Dispose()
                     If mh.TyokkaZahyo(0) = 0 Then
                         iP = New Pen(Brushes.Red)
                     Else
                         iP = New Pen(Brushes.Blue)
                     End If
+                    iP.Width = 40
                     If mh.CadData(i, 1) = mh.CadData(i, 3) Then
                         ka.X = Int(Val(mh.CadData(i, 1))) - 75
                         ka.Y = Int(Math.Min(Val(mh.CadData(i, 2)), Val(mh.CadData(i, 4))))
@@ -197,6 +199,7 @@ Partial Public Class maincad
                         mh.TyokkaZahyo(4) = mh.CadData(i, 2)
                         mh.TyokkaKabeHantei()
                     End If
+                    iP.Dispose()
                     If mh.TyokkaZahyo(0) = 0 Then
                         iP = New Pen(Brushes.Red)
                     Else
@@ -215,7 +218,8 @@ Partial Public Class maincad
 
 
         ' Frame-wall construction stops here. The column checks below apply only to post-and-beam.
-        If Radio枠組壁工法.Checked = True Then Exit Sub
+        iP.Dispose()
+        If Radio枠組壁工法.Checked = True Then iB.Dispose() : Exit Sub
 
         For i = 1 To mh.LineCount
             ' Checks a column at the first point. Type 6 has only this point, while types 4 and 41
@@ -229,6 +233,7 @@ Partial Public Class maincad
                 mh.TyokkaZahyo(3) = 0
                 mh.TyokkaZahyo(4) = 0
                 mh.TyokkaHasiraHantei()
+                iB.Dispose()
                 If mh.TyokkaZahyo(0) = 0 Then
                     iB = New System.Drawing.SolidBrush(System.Drawing.Color.Red)
                 Else
@@ -250,6 +255,7 @@ Partial Public Class maincad
                 mh.TyokkaZahyo(3) = 0
                 mh.TyokkaZahyo(4) = 0
                 mh.TyokkaHasiraHantei()
+                iB.Dispose()
                 If mh.TyokkaZahyo(0) = 0 Then
                     iB = New System.Drawing.SolidBrush(System.Drawing.Color.Red)
                 Else
@@ -262,6 +268,7 @@ Partial Public Class maincad
                 iny.FillRectangle(iB, a(1) - 100, a(2) - 100, 200, 200)
             End If
         Next
+        iB.Dispose()
     End Sub
 
 End Class
