@@ -41,19 +41,22 @@ Partial Public Class maincad
         Call tpg()
 
         ' With no lines, the composite-frame pass below is skipped as well.
-        If mh.LineCount = 0 Then Exit Sub
+        If mh.LineCount = 0 Then
+            jmojifont.Dispose() : sf.Dispose() : Syasenpen.Dispose() : Syasen0BR.Dispose()
+            Exit Sub
+        End If
         For ProNumTori = 1 To mh.LineCount '図形登録
             If mh.CadData(ProNumTori, 8) = mh.Kaisu And mh.CadData(ProNumTori, 0) = 41 Then
 
                 ' Codes not listed here keep the pen from the previous matching line, or the
                 ' initial grey if there is none.
-                If mh.CadData(ProNumTori, 7) = 36 Then Syasenpen = New Pen(Color.FromArgb(204, 0, 204))
-                If mh.CadData(ProNumTori, 7) = 37 Then Syasenpen = New Pen(Color.FromArgb(0, 0, 204))
-                If mh.CadData(ProNumTori, 7) = 38 Then Syasenpen = New Pen(Color.FromArgb(0, 153, 153))
-                If mh.CadData(ProNumTori, 7) = 39 Then Syasenpen = New Pen(Color.FromArgb(204, 51, 51))
-                If mh.CadData(ProNumTori, 7) = 40 Then Syasenpen = New Pen(Color.FromArgb(51, 0, 0))
-                If mh.CadData(ProNumTori, 7) = 41 Then Syasenpen = New Pen(Color.FromArgb(128, 128, 0))
-                If mh.CadData(ProNumTori, 7) = 89 Then Syasenpen = New Pen(Color.FromArgb(0, 125, 0))
+                If mh.CadData(ProNumTori, 7) = 36 Then Syasenpen.Color = Color.FromArgb(204, 0, 204)
+                If mh.CadData(ProNumTori, 7) = 37 Then Syasenpen.Color = Color.FromArgb(0, 0, 204)
+                If mh.CadData(ProNumTori, 7) = 38 Then Syasenpen.Color = Color.FromArgb(0, 153, 153)
+                If mh.CadData(ProNumTori, 7) = 39 Then Syasenpen.Color = Color.FromArgb(204, 51, 51)
+                If mh.CadData(ProNumTori, 7) = 40 Then Syasenpen.Color = Color.FromArgb(51, 0, 0)
+                If mh.CadData(ProNumTori, 7) = 41 Then Syasenpen.Color = Color.FromArgb(128, 128, 0)
+                If mh.CadData(ProNumTori, 7) = 89 Then Syasenpen.Color = Color.FromArgb(0, 125, 0)
 
                 Syasenpen.DashStyle = Drawing2D.DashStyle.Dash
                 ' Val returns a Double, and storing it in Integer rounds it. Toorisin_Shin
@@ -77,7 +80,7 @@ Partial Public Class maincad
 
                 End If
 
-                Syasen0BR = New SolidBrush(Color.FromArgb(255, 102, 0))
+                Syasen0BR.Color = Color.FromArgb(255, 102, 0)
                 ' Endpoint markers and the dashed line are drawn before the length and strength
                 ' filters below. A line that gets filtered out still appears and only loses its
                 ' label.
@@ -120,15 +123,16 @@ Partial Public Class maincad
                 ' With the menu item off, the label is the wall type plus the height class text,
                 ' coloured by type. With it on, the label is the wall type plus the ratio from
                 ' column 6.
+                JunkabeAllDATAMoji2 = ""
                 If 準耐壁倍率ToolStripMenuItem.Checked = False Then
 
-                    If mh.CadData(ProNumTori, 7) = 36 Then Syasen0BR = New SolidBrush(Color.FromArgb(204, 0, 204)) '通り芯記号表示
-                    If mh.CadData(ProNumTori, 7) = 37 Then Syasen0BR = New SolidBrush(Color.FromArgb(0, 0, 204))
-                    If mh.CadData(ProNumTori, 7) = 38 Then Syasen0BR = New SolidBrush(Color.FromArgb(0, 153, 153))
-                    If mh.CadData(ProNumTori, 7) = 39 Then Syasen0BR = New SolidBrush(Color.FromArgb(204, 51, 51))
-                    If mh.CadData(ProNumTori, 7) = 40 Then Syasen0BR = New SolidBrush(Color.FromArgb(51, 0, 0))
-                    If mh.CadData(ProNumTori, 7) = 41 Then Syasen0BR = New SolidBrush(Color.FromArgb(128, 128, 0))
-                    If mh.CadData(ProNumTori, 7) = 89 Then Syasen0BR = New SolidBrush(Color.FromArgb(0, 125, 0))
+                    If mh.CadData(ProNumTori, 7) = 36 Then Syasen0BR.Color = Color.FromArgb(204, 0, 204) '通り芯記号表示
+                    If mh.CadData(ProNumTori, 7) = 37 Then Syasen0BR.Color = Color.FromArgb(0, 0, 204)
+                    If mh.CadData(ProNumTori, 7) = 38 Then Syasen0BR.Color = Color.FromArgb(0, 153, 153)
+                    If mh.CadData(ProNumTori, 7) = 39 Then Syasen0BR.Color = Color.FromArgb(204, 51, 51)
+                    If mh.CadData(ProNumTori, 7) = 40 Then Syasen0BR.Color = Color.FromArgb(51, 0, 0)
+                    If mh.CadData(ProNumTori, 7) = 41 Then Syasen0BR.Color = Color.FromArgb(128, 128, 0)
+                    If mh.CadData(ProNumTori, 7) = 89 Then Syasen0BR.Color = Color.FromArgb(0, 125, 0)
 
                     cad.ScaleTransform(1, -1) '------------------------------
                     'mh.CadData(Commd@(10) 0=軸線名 1=大梁名 2=間柱名 3=斜め梁　4＝筋交い　5＝構造壁　6=小梁 
@@ -166,9 +170,9 @@ Partial Public Class maincad
 
                     ' A ratio above 1.5 is shown in red, and anything else in black.
                     If Val(mh.CadData(ProNumTori, 6)) > 1.5 Then '表示色変更"■耐震部"１．５らしい。
-                        Syasen0BR = New SolidBrush(Color.FromArgb(255, 0, 0))
+                        Syasen0BR.Color = Color.FromArgb(255, 0, 0)
                     Else
-                        Syasen0BR = New SolidBrush(Color.FromArgb(0, 0, 0))
+                        Syasen0BR.Color = Color.FromArgb(0, 0, 0)
                     End If
 
                     cad.ScaleTransform(1, -1) '------------------------------
@@ -271,6 +275,7 @@ Partial Public Class maincad
                 ipj = ProNumTori : Call tjb()
             End If
         Next ProNumTori
+        jmojifont.Dispose() : sf.Dispose() : Syasenpen.Dispose() : Syasen0BR.Dispose()
 
     End Sub
 
