@@ -86,6 +86,7 @@ Partial Public Class zokuseihensyu
             ' displayed area unit.
             Area = Area + (hekisenZahyo(a + 1, 1) + hekisenZahyo(a, 1)) * (hekisenZahyo(a + 1, 2) - hekisenZahyo(a, 2)) / 1000000
         Next
+        Area = Area + (hekisenZahyo(1, 1) + hekisenZahyo(4, 1)) * (hekisenZahyo(1, 2) - hekisenZahyo(4, 2)) / 1000000
 
         ' Halves the absolute sum and truncates to two decimals, so winding direction does not
         ' matter. Example: a sum of 25.678 gives 1283.9, Fix gives 1283, and the area is 12.83.
