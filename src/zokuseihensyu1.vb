@@ -284,9 +284,9 @@ Public Class zokuseihensyu1
 
     Private Sub アセンブリ選択ダイアログ_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Dim tyuushutu_bangou2 As String = ""
-        ' Modes 3 and 4 return focus to their parent form instead of re-enabling maincad. Timer2
+        ' Modes 3, 4 and 5 return focus to their parent form instead of re-enabling maincad. Timer2
         ' stays disabled for them.
-        If FromZokuseiHensyu1 = 3 Then  '計算機呼び出し
+        If FromZokuseiHensyu1 = 3 Or FromZokuseiHensyu1 = 5 Then  '計算機呼び出し
             ZokuseiHensyu1FormChk = False
             ZokuseiHensyuFormChk = True
             zokuseihensyu.BringToFront()
@@ -564,9 +564,9 @@ Public Class zokuseihensyu1
                         ' A diagonal axis number is kept only if its NanameSinData kind is 4 for
                         ' direction 1 or 3 for direction 2. Otherwise 0 is stored. An empty box
                         ' gives Val 0, so 0 is stored with no message.
-                        If SinData(WWorkLine, 0) = 1 And NanameSinData(Val(Text斜め軸番号１.Text), 0) = 4 Then
+                        If SinData(WWorkLine, 0) = 1 AndAlso Val(Text斜め軸番号１.Text) <= NanameSinData.GetUpperBound(0) AndAlso NanameSinData(Val(Text斜め軸番号１.Text), 0) = 4 Then
                             SinData(WWorkLine, 20) = Val(Text斜め軸番号１.Text)
-                        ElseIf SinData(WWorkLine, 0) = 2 And NanameSinData(Val(Text斜め軸番号１.Text), 0) = 3 Then
+                        ElseIf SinData(WWorkLine, 0) = 2 AndAlso Val(Text斜め軸番号１.Text) <= NanameSinData.GetUpperBound(0) AndAlso NanameSinData(Val(Text斜め軸番号１.Text), 0) = 3 Then
                             SinData(WWorkLine, 20) = Val(Text斜め軸番号１.Text)
                         Else
                             If Val(Text斜め軸番号１.Text) > 0 Then
@@ -576,9 +576,9 @@ Public Class zokuseihensyu1
                             SinData(WWorkLine, 20) = 0
                         End If
                         '-----------------------------------------------------------------------------------
-                        If SinData(WWorkLine, 0) = 1 And NanameSinData(Val(Text斜め軸番号２.Text), 0) = 4 Then
+                        If SinData(WWorkLine, 0) = 1 AndAlso Val(Text斜め軸番号２.Text) <= NanameSinData.GetUpperBound(0) AndAlso NanameSinData(Val(Text斜め軸番号２.Text), 0) = 4 Then
                             SinData(WWorkLine, 21) = Val(Text斜め軸番号２.Text)
-                        ElseIf SinData(WWorkLine, 0) = 2 And NanameSinData(Val(Text斜め軸番号２.Text), 0) = 3 Then
+                        ElseIf SinData(WWorkLine, 0) = 2 AndAlso Val(Text斜め軸番号２.Text) <= NanameSinData.GetUpperBound(0) AndAlso NanameSinData(Val(Text斜め軸番号２.Text), 0) = 3 Then
                             SinData(WWorkLine, 21) = Val(Text斜め軸番号２.Text)
                         Else
                             If Val(Text斜め軸番号２.Text) > 0 Then
@@ -622,9 +622,9 @@ Public Class zokuseihensyu1
 
                     If GaisyuSinChk = True Then
                         '-----------------------------------------------------------------------
-                        If SinData(WWorkLine, 0) = 1 And NanameSinData(Val(Text斜め軸番号１.Text), 0) = 4 Then
+                        If SinData(WWorkLine, 0) = 1 AndAlso Val(Text斜め軸番号１.Text) <= NanameSinData.GetUpperBound(0) AndAlso NanameSinData(Val(Text斜め軸番号１.Text), 0) = 4 Then
                             SinData(WWorkLine, 22) = Val(Text斜め軸番号１.Text)
-                        ElseIf SinData(WWorkLine, 0) = 2 And NanameSinData(Val(Text斜め軸番号１.Text), 0) = 3 Then
+                        ElseIf SinData(WWorkLine, 0) = 2 AndAlso Val(Text斜め軸番号１.Text) <= NanameSinData.GetUpperBound(0) AndAlso NanameSinData(Val(Text斜め軸番号１.Text), 0) = 3 Then
                             SinData(WWorkLine, 22) = Val(Text斜め軸番号１.Text)
                         Else
                             If Val(Text斜め軸番号１.Text) > 0 Then
@@ -634,9 +634,9 @@ Public Class zokuseihensyu1
                             SinData(WWorkLine, 22) = 0
                         End If
                         '-----------------------------------------------------------------------
-                        If SinData(WWorkLine, 0) = 1 And NanameSinData(Val(Text斜め軸番号２.Text), 0) = 4 Then
+                        If SinData(WWorkLine, 0) = 1 AndAlso Val(Text斜め軸番号２.Text) <= NanameSinData.GetUpperBound(0) AndAlso NanameSinData(Val(Text斜め軸番号２.Text), 0) = 4 Then
                             SinData(WWorkLine, 23) = Val(Text斜め軸番号２.Text)
-                        ElseIf SinData(WWorkLine, 0) = 2 And NanameSinData(Val(Text斜め軸番号２.Text), 0) = 3 Then
+                        ElseIf SinData(WWorkLine, 0) = 2 AndAlso Val(Text斜め軸番号２.Text) <= NanameSinData.GetUpperBound(0) AndAlso NanameSinData(Val(Text斜め軸番号２.Text), 0) = 3 Then
                             SinData(WWorkLine, 23) = Val(Text斜め軸番号２.Text)
                         Else
                             If Val(Text斜め軸番号２.Text) > 0 Then
