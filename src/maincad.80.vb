@@ -25,7 +25,7 @@ Partial Public Class maincad
 
         ' This Font constructor takes Size in points, and the transform on iny still scales the
         ' drawn text.
-        Dim kt As Font = New Font(ma.ml.Ό(), Size, FontStyle.Regular)
+        Dim kt As Font = New Font(ma.ml.Ό(), Math.Max(1, Size), FontStyle.Regular)
 
         Dim kb As SolidBrush, p2 As Pen
         Dim SidePoint2() As Point
