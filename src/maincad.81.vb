@@ -25,7 +25,7 @@ Partial Public Class maincad
         ' similar size on screen. At 0.04 or below the size stays 250. At 0.08 it is Fix(250 *
         ' 0.04 / 0.08) = 125, and at 0.5 it is 20.
         Dim LocalFontSize As Integer = 250 : If mh.scaleFactor > 0.04 Then LocalFontSize = Fix(LocalFontSize * 0.04 / mh.scaleFactor)
-        gtf = New Font(ml.fontName(), LocalFontSize, FontStyle.Regular)
+        gtf = New Font(ml.fontName(), Math.Max(1, LocalFontSize), FontStyle.Regular)
 
         Dim TouchiBrush As SolidBrush
         Dim GaikakuPen As Pen
