@@ -48,9 +48,7 @@ Partial Public Class insatu
         Hp2 = New Point(-2500, -500)
         Hp = New Point() {Hp0, Hp1, Hp2}
         ' RGB packs red, green and blue into an OLE colour value and FromOle turns it back into a
-        ' Color, so the three arguments read as plain red, green and blue. In fill mode, this
-        ' first brush is what a polygon gets if its case is neither 1 nor 2 and no earlier filled
-        ' polygon has set another brush.
+        ' Color, so the three arguments read as plain red, green and blue.
         TextBrush = New SolidBrush(ColorTranslator.FromOle(RGB(245, 255, 255)))
         GrayPen = New Pen(ColorTranslator.FromOle(RGB(150, 150, 150)))
         TitleStr = ""
@@ -642,13 +640,14 @@ Partial Public Class insatu
                     ' False fills the area in its case colour, and True draws the red outline and
                     ' area label instead.
                     If ma.mh.柱負担面積作図Chk = False Then
-                        ' Cases 1 and 2 get their own colours. Any other case keeps the brush of
-                        ' the previous filled group, or the initial pale brush if none has been
-                        ' set yet.
+                        ' Cases 1 and 2 get their own colours. Any other case gets the pale
+                        ' default colour.
                         If HasiraCase = 1 Then
                             TextBrush = New SolidBrush(ColorTranslator.FromOle(RGB(207, 255, 161)))
                         ElseIf HasiraCase = 2 Then
                             TextBrush = New SolidBrush(ColorTranslator.FromOle(RGB(144, 195, 246)))
+                        Else
+                            TextBrush = New SolidBrush(ColorTranslator.FromOle(RGB(245, 255, 255)))
                         End If
                         ' Winding fills every enclosed region. A boundary that crosses itself or
                         ' doubles back is therefore filled solid, instead of leaving alternate
