@@ -53,6 +53,27 @@ Public Class DrawingTests
         mh.WorkLineCount = mh.LineCount
     End Sub
 
+    ' Column-load areas on storey 1, one 2000 square per group, 3000 apart, of the types given.
+    Friend Shared Sub ColumnLoadSquares(ParamArray types() As Integer)
+        Array.Clear(mh.HasiraHutanData, 0, mh.HasiraHutanData.Length)
+        mh.HasiraHutanCount = 0 : mh.KobetuHasiraHutanCount = types.Length
+        For g = 1 To types.Length
+            For Each c In {({0, 0}), ({2000, 0}), ({2000, 2000}), ({0, 2000})}
+                Dim n = mh.HasiraHutanCount
+                mh.HasiraHutanData(n, 0) = 1 : mh.HasiraHutanData(n, 1) = c(0) + 3000 * (g - 1) : mh.HasiraHutanData(n, 2) = c(1)
+                mh.HasiraHutanData(n, 7) = types(g - 1) : mh.HasiraHutanData(n, 8) = g
+                mh.HasiraHutanCount = n + 1
+            Next
+        Next
+    End Sub
+
+    ' The colour of the board's pixel at the drawing point (x, y).
+    Private Shared Function BoardColour(f As KabeChk6.maincad, x As Single, y As Single) As Integer
+        Dim p = {New PointF(x, y)}
+        CType(GetField(f, "iny"), Graphics).Transform.TransformPoints(p)
+        Return CType(f.main_bord.Image, Bitmap).GetPixel(CInt(p(0).X), CInt(p(0).Y)).ToArgb()
+    End Function
+
     Private Function Rows(kind As Integer, floor As Integer) As Integer
         Dim n = 0
         For i = 1 To mh.LineCount
@@ -160,6 +181,21 @@ Public Class DrawingTests
                Assert.Equal(0, mh.KobetuMensekiCount)
                Assert.Equal(0, CInt(mh.MensekiData(1, 8)))
                Assert.False(f.戻るToolStripMenuItem.Enabled)
+           End Sub)
+    End Sub
+
+    ' thw (column-load areas filled by type): a group of neither type 1 nor 2 after a type 1 group
+    ' gets the light cyan default, not the type 1 green.
+    <Fact>
+    Public Sub ColumnLoadGroupOfNoTypeAfterAType1GroupGetsTheDefaultFill()
+        Ui(Sub()
+               Dim f = Floor1()
+               ColumnLoadSquares(1, 0)
+               mh.柱負担面積作図Chk = False
+               Invoke(f, "thw")
+               Dim fill = BoardColour(f, 4000, 1000)
+               mh.HasiraHutanCount = 0 : mh.KobetuHasiraHutanCount = 0
+               Assert.Equal(Color.FromArgb(245, 255, 255).ToArgb(), fill)
            End Sub)
     End Sub
 
