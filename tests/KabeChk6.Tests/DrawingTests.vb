@@ -199,6 +199,30 @@ Public Class DrawingTests
            End Sub)
     End Sub
 
+    ' Above a scale factor of 10 the label font size of the column-load areas (tol, thw) and the
+    ' picked floor area (thv) works out at 0: the areas are still drawn.
+    <Fact>
+    Public Sub AreasAreDrawnAtAScaleAboveTen()
+        Ui(Sub()
+               Dim f = Floor1()
+               Dim scale = mh.scaleFactor
+               ColumnLoadSquares(1)
+               For Each c In {({0, 0}), ({2000, 0}), ({2000, 2000}), ({0, 2000})}
+                   CheckTests.Row(500, c(0), c(1), 0, 0, 1, 1)
+               Next
+               mh.TakakuYukaCount = 1 : mh.SentakuTakakuYukaCount = 1 : mh.WorkStyle = 6
+               mh.scaleFactor = 11
+               Try
+                   Invoke(f, "tol")
+                   Assert.Equal(Color.FromArgb(255, 204, 255).ToArgb(), BoardColour(f, 1000, 1000))
+                   Invoke(f, "thw")
+                   Invoke(f, "thv")
+               Finally
+                   mh.scaleFactor = scale : mh.HasiraHutanCount = 0 : mh.KobetuHasiraHutanCount = 0
+               End Try
+           End Sub)
+    End Sub
+
     ' --- J11 bulk delete and copy ---
 
     <Fact>
