@@ -172,6 +172,23 @@ Public Class PrintTests
            End Sub)
     End Sub
 
+    ' The column-load area page (柱負担面積作図) filled by case: a group of neither case 1 nor 2 after a
+    ' case 1 group gets the pale default, not the case 1 green.
+    <Fact>
+    Public Sub ColumnLoadGroupOfNoCaseAfterACase1GroupPrintsTheDefaultFill()
+        Ui(Sub()
+               DrawingTests.ColumnLoadSquares(1, 0)
+               mh.柱負担面積作図Chk = False
+               Using p As New KabeChk6.insatu(), page As New Bitmap(400, 200), g = Graphics.FromImage(page)
+                   SetField(p, "bpn", 1)
+                   g.ScaleTransform(0.05F, 0.05F)
+                   Invoke(p, "柱負担面積作図", g)
+                   mh.HasiraHutanCount = 0 : mh.KobetuHasiraHutanCount = 0
+                   Assert.Equal(Color.FromArgb(245, 255, 255).ToArgb(), page.GetPixel(200, 50).ToArgb())
+               End Using
+           End Sub)
+    End Sub
+
     ' The preview's print button prints the document the set handed over (PrintDocument4) to the
     ' default printer, a CUPS PDF queue (.ci/run sets it up).
     <Fact>
