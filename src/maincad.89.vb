@@ -47,11 +47,13 @@ Partial Public Class maincad
                 For i = 1 To mh.DxfData1count
                     ' The pen is reused across rows. A style code other than 0 to 4 keeps the
                     ' previous row's dash style.
+                    If mh.DxfData1(i, 0) <> 3 Then
                     If mh.DxfData1(i, 6) = 0 Then pn.DashStyle = Drawing2D.DashStyle.Solid
                     If mh.DxfData1(i, 6) = 1 Then pn.DashStyle = Drawing2D.DashStyle.Dash
                     If mh.DxfData1(i, 6) = 2 Then pn.DashStyle = Drawing2D.DashStyle.Dot
                     If mh.DxfData1(i, 6) = 3 Then pn.DashStyle = Drawing2D.DashStyle.DashDot
                     If mh.DxfData1(i, 6) = 4 Then pn.DashStyle = Drawing2D.DashStyle.DashDotDot
+                    End If
                     If mh.DxfData1(i, 0) = 1 Then
                         For j = 1 To 4
                             ' Val turns non-numeric text into 0, and Int rounds down, so -2.5
@@ -100,11 +102,13 @@ Partial Public Class maincad
         ElseIf mh.Kaisu = 2 Then
             If mh.DxfData2count > 0 Then
                 For i = 1 To mh.DxfData2count
+                    If mh.DxfData2(i, 0) <> 3 Then
                     If mh.DxfData2(i, 6) = 0 Then pn.DashStyle = Drawing2D.DashStyle.Solid
                     If mh.DxfData2(i, 6) = 1 Then pn.DashStyle = Drawing2D.DashStyle.Dash
                     If mh.DxfData2(i, 6) = 2 Then pn.DashStyle = Drawing2D.DashStyle.Dot
                     If mh.DxfData2(i, 6) = 3 Then pn.DashStyle = Drawing2D.DashStyle.DashDot
                     If mh.DxfData2(i, 6) = 4 Then pn.DashStyle = Drawing2D.DashStyle.DashDotDot
+                    End If
                     If mh.DxfData2(i, 0) = 1 Then
                         For j = 1 To 4
                             p(j) = Int(Val(mh.DxfData2(i, j)))
@@ -139,11 +143,13 @@ Partial Public Class maincad
         ElseIf mh.Kaisu = 3 Then
             If mh.DxfData3count > 0 Then
                 For i = 1 To mh.DxfData3count
+                    If mh.DxfData3(i, 0) <> 3 Then
                     If mh.DxfData3(i, 6) = 0 Then pn.DashStyle = Drawing2D.DashStyle.Solid
                     If mh.DxfData3(i, 6) = 1 Then pn.DashStyle = Drawing2D.DashStyle.Dash
                     If mh.DxfData3(i, 6) = 2 Then pn.DashStyle = Drawing2D.DashStyle.Dot
                     If mh.DxfData3(i, 6) = 3 Then pn.DashStyle = Drawing2D.DashStyle.DashDot
                     If mh.DxfData3(i, 6) = 4 Then pn.DashStyle = Drawing2D.DashStyle.DashDotDot
+                    End If
                     If mh.DxfData3(i, 0) = 1 Then
                         For j = 1 To 4
                             p(j) = Int(Val(mh.DxfData3(i, j)))
