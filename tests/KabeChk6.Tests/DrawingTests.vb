@@ -223,6 +223,29 @@ Public Class DrawingTests
            End Sub)
     End Sub
 
+    ' The imported DXF back data, drawn on its own floor (tnz) and from the floor above with 下階
+    ' (toa): a text row, whose column 6 holds its label, of height 1, zoomed out to 0.08.
+    <Fact>
+    Public Sub DxfTextRowIsDrawnOnItsFloorAndFromTheFloorAbove()
+        Ui(Sub()
+               Dim f = Floor1()
+               Dim scale = mh.scaleFactor
+               mh.DxfData1count = 1
+               mh.DxfData1(1, 0) = 3 : mh.DxfData1(1, 1) = 0 : mh.DxfData1(1, 2) = 0 : mh.DxfData1(1, 3) = 1 : mh.DxfData1(1, 6) = "A"
+               mh.scaleFactor = 0.08
+               Try
+                   Invoke(f, "tnz")
+                   mh.Kaisu = 2
+                   ' The radios' handler reads their case through a hidden property name.
+                   Try : f.RadioButton下階.Checked = True : Catch ex As MissingMemberException : End Try
+                   Invoke(f, "toa")
+               Finally
+                   mh.DxfData1count = 0 : mh.scaleFactor = scale : mh.Kaisu = 1
+                   Try : f.RadioButton当階.Checked = True : Catch ex As MissingMemberException : End Try
+               End Try
+           End Sub)
+    End Sub
+
     ' --- J11 bulk delete and copy ---
 
     <Fact>
