@@ -10,6 +10,7 @@ Partial Public Class maincad
     Private Sub tom()
         Dim pn As New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
         Dim br As New SolidBrush(ColorTranslator.FromOle(RGB(245, 255, 255)))
+        Dim prevPn As Pen
         Dim a(6) As Integer
         Dim rec As Rectangle
         Dim asx As Object
@@ -33,6 +34,7 @@ Partial Public Class maincad
                     ' Every wall of this storey first gets a white stroke 160 wide, a little wider
                     ' than the 150 outline drawn later, so the coloured outlines sit on a white
                     ' band.
+                    pn.Dispose()
                     pn = New Pen(Brushes.White)
                     pn.Width = 160
 
@@ -68,6 +70,7 @@ Partial Public Class maincad
                     ' Only codes 10 to 20 set a colour. In mode 0 any other code keeps the pen
                     ' left by the previous row, or by the white first pass, and only its width is
                     ' reset below.
+                    prevPn = pn
                     If mh.CadData(i, 7) = 10 Then
                         pn = New Pen(ColorTranslator.FromOle(RGB(255, 153, 204)))
                     End If
@@ -101,6 +104,7 @@ Partial Public Class maincad
                     If mh.CadData(i, 7) = 20 Then
                         pn = New Pen(ColorTranslator.FromOle(RGB(119, 119, 119)))
                     End If
+                    If pn IsNot prevPn Then prevPn.Dispose()
                     If Radio枠組壁工法.Checked = True Then
 
                         If mh.KabeSiyoHyoji = 0 Then
@@ -145,6 +149,7 @@ Partial Public Class maincad
                             ' Axis-aligned is grey. It is red when either run is under 50, pink
                             ' when either is under 100, and cyan otherwise. For example, a run of
                             ' 40 with a rise of 900 gives red.
+                            pn.Dispose()
                             If mh.CadData(i, 1) = mh.CadData(i, 3) Or mh.CadData(i, 2) = mh.CadData(i, 4) Then
                                 pn = New Pen(ColorTranslator.FromOle(RGB(100, 100, 100)))
                             Else
@@ -200,6 +205,7 @@ Partial Public Class maincad
                             iny.DrawLine(pn, a(1), a(2), a(3), a(4))
 
                         ElseIf mh.KabeSiyoHyoji = 1 Then
+                            pn.Dispose()
                             If mh.CadData(i, 1) = mh.CadData(i, 3) Or mh.CadData(i, 2) = mh.CadData(i, 4) Then
                                 pn = New Pen(ColorTranslator.FromOle(RGB(100, 100, 100)))
                             Else
@@ -352,6 +358,7 @@ zusi:
                         mh.CadData(i, 0) = 6 Then
                         ' Column 7 equal to 5 gives the same magenta as the marks drawn last
                         ' below, so these rows stand apart from the rest.
+                        br.Dispose()
                         If mh.CadData(i, 7) = 5 Then
                             br = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255)))
                         Else
@@ -369,6 +376,7 @@ zusi:
                 For i = 1 To mh.LineCount
                     If mh.CadData(i, 8) = mh.Kaisu And _
                          mh.CadData(i, 0) = 9 Then
+                        pn.Dispose()
                         pn = New Pen(ColorTranslator.FromOle(RGB(0, 0, 255)))
                         For j = 1 To 2
                             a(j) = Int(Val(mh.CadData(i, j)))
@@ -380,6 +388,7 @@ zusi:
                 For i = 1 To mh.LineCount
                     If mh.CadData(i, 8) = mh.Kaisu And _
                         mh.CadData(i, 0) = 400 Then
+                        br.Dispose()
                         If mh.CadData(i, 7) = 5 Then
                             br = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255)))
                         Else
@@ -397,6 +406,7 @@ zusi:
                     ' Unlike the other mark loops, this one does not test column 8, so these
                     ' circles show on every storey.
                     If mh.CadData(i, 0) = 8 Then
+                        pn.Dispose()
                         pn = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
                         For j = 1 To 2
                             a(j) = Int(Val(mh.CadData(i, j)))
@@ -414,6 +424,8 @@ zusi:
                 Label筋かい数４.Text = mh.KataSujiHonsu(3)
             End If
         End If
+        pn.Dispose()
+        br.Dispose()
     End Sub
 
 End Class
