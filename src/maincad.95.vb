@@ -26,16 +26,23 @@ Partial Public Class maincad
 
         ' No markers are drawn unless mh.DanperUMUchk is set.
         If Not mh.DanperUMUchk Then
+            pen.Dispose()
+            br.Dispose()
             Exit Sub
         End If
 
-        If mh.LineCount = 0 Then Exit Sub
+        If mh.LineCount = 0 Then
+            pen.Dispose()
+            br.Dispose()
+            Exit Sub
+        End If
 
         ' CadData rows are read from 1 to LineCount, so row 0 is never drawn.
         For i = 1 To mh.LineCount
             If mh.CadData(i, 8) = mh.Kaisu And mh.CadData(i, 0) = 200 Then
                 If mh.CadData(i, 10) = 0 Or mh.CadData(i, 10) = 4 Then
 
+                    br.Dispose()
                     If mh.CadData(i, 10) = 0 Then
                         br = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(0, 255, 0)))
                     Else
@@ -63,6 +70,7 @@ Partial Public Class maincad
 
                 ElseIf mh.CadData(i, 10) = 1 Or mh.CadData(i, 10) = 5 Then
 
+                    br.Dispose()
                     If mh.CadData(i, 10) = 1 Then
                         br = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(0, 255, 0)))
                     Else
@@ -89,6 +97,7 @@ Partial Public Class maincad
 
                 ElseIf mh.CadData(i, 10) = 2 Or mh.CadData(i, 10) = 6 Then
 
+                    br.Dispose()
                     If mh.CadData(i, 10) = 2 Then
                         br = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(0, 255, 0)))
                     Else
@@ -113,6 +122,7 @@ Partial Public Class maincad
 
                 ElseIf mh.CadData(i, 10) = 3 Or mh.CadData(i, 10) = 7 Then
 
+                    br.Dispose()
                     If mh.CadData(i, 10) = 3 Then
                         br = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(0, 255, 0)))
                     Else
@@ -139,6 +149,9 @@ Partial Public Class maincad
             End If
         Next
 
+        pen.Dispose()
+        br.Dispose()
+
     End Sub
 
     ''' <summary>その他の線を描写する</summary>
@@ -155,7 +168,11 @@ Partial Public Class maincad
         pen = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(100, 100, 100)))
         br = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(100, 100, 100)))
 
-        If mh.LineCount = 0 Then Exit Sub
+        If mh.LineCount = 0 Then
+            pen.Dispose()
+            br.Dispose()
+            Exit Sub
+        End If
 
         ' Columns 1 to 4 hold x1, y1, x2, y2. Every branch sets pen.Width itself because the one
         ' pen is shared, so a width set for an earlier entry would otherwise carry over.
@@ -242,6 +259,9 @@ Partial Public Class maincad
                 End If
             End If
         Next
+
+        pen.Dispose()
+        br.Dispose()
 
     End Sub
 
