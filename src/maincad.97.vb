@@ -114,6 +114,8 @@ Partial Public Class maincad
                 End If
             Next is1
         End If
+        a.Dispose()
+        novArea.Dispose()
     End Sub
 
     ''' <summary>
@@ -134,6 +136,9 @@ Partial Public Class maincad
             kA = mh.Kaisu - 1
 
         ElseIf RadioButton当階.Checked = True Then
+            a.Dispose()
+            b.Dispose()
+            novArea.Dispose()
             Exit Sub
         ElseIf RadioButton上階.Checked = True Then
             kA = mh.Kaisu + 1
@@ -242,5 +247,8 @@ Partial Public Class maincad
                 End If
             Next is1
         End If
+        a.Dispose()
+        b.Dispose()
+        novArea.Dispose()
     End Sub
 End Class
