@@ -246,6 +246,32 @@ Public Class DrawingTests
            End Sub)
     End Sub
 
+    ' too (the wall-and-column-below view of floor 2), frame-wall method: a wall of this floor is
+    ' outlined 40 wide, like the floor below.
+    <Fact>
+    Public Sub FrameWallOutlineOfThisFloorIs40Wide()
+        Ui(Sub()
+               Dim f = Floor1()
+               mh.Kaisu = 2
+               CheckTests.Wall(100, 100, 300, 100, 1, 2)
+               ' The method radios are set with their handler detached: it compares labels with a hidden value.
+               Dim waku = f.Radio枠組壁工法, jiku = f.Radio軸組工法, wasJiku = jiku.Checked
+               Dim method = Sub(w As Boolean, j As Boolean)
+                                f.Radio枠組壁工法 = Nothing : f.Radio軸組工法 = Nothing
+                                waku.Checked = w : jiku.Checked = j
+                                f.Radio枠組壁工法 = waku : f.Radio軸組工法 = jiku
+                            End Sub
+               Dim board = GetField(f, "iny")
+               Using bmp As New Bitmap(400, 200), g = Graphics.FromImage(bmp)
+                   method(True, False) : SetField(f, "iny", g)
+                   Invoke(f, "too")
+                   method(False, wasJiku) : SetField(f, "iny", board)
+                   ' The outline's top side runs along y = 25, from y = 5 to 45.
+                   Assert.Equal(Color.Red.ToArgb(), bmp.GetPixel(200, 40).ToArgb())
+               End Using
+           End Sub)
+    End Sub
+
     ' --- J11 bulk delete and copy ---
 
     <Fact>
