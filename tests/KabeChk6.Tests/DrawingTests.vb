@@ -348,6 +348,32 @@ Public Class DrawingTests
            End Sub)
     End Sub
 
+    ' 床区画線変更 of a picked Y-direction zone, x 1000 to 4640 and y 0 to 3640, its lower side put 1820
+    ' below the upper one (base 1): the area is 3640 × 1820, edge 4 back to corner 1 counted.
+    <Fact>
+    Public Sub ZoneLineChangeCountsTheClosingEdgeInTheArea()
+        Ui(Sub()
+               Dim f = Floor1()
+               ' The four edges of zone 1 as the zone job stores them, all picked (column 7 = 5).
+               CheckTests.Row(14, 1000, 0, 4640, 0, 1, 1) : CheckTests.Row(14, 4640, 0, 4640, 3640, 1, 1)
+               CheckTests.Row(14, 4640, 3640, 1000, 3640, 1, 1) : CheckTests.Row(14, 1000, 3640, 1000, 0, 1, 1)
+               For i = 1 To 4
+                   mh.CadData(i, 5) = "A" : mh.CadData(i, 6) = 2 : mh.CadData(i, 7) = 5 : mh.CadData(i, 10) = 13.24
+               Next
+               mh.YukaKukakuCount = 1 : mh.YukaKukakuHoko = 2
+               mh.WorkSentakuSyile = 8 : mh.WorkStyle = 6 : mh.WWorkLine = 1
+               f.属性編集ToolStripMenuItem.Enabled = True
+               f.属性編集ToolStripMenuItem.PerformClick()
+               Dim z = KabeChk6.My.MyProject.Forms.zokuseihensyu
+               z.Button呼出2.PerformClick()   ' opens the zone line panel (kar picks the four edges)
+               z.Radio壁線方向基点1.Checked = True
+               z.Text壁線方向距離変更.Text = "1820"
+               AnsweringYes(Sub() z.Button床区画線変更.PerformClick())
+               Assert.Equal(1820.0, CDbl(mh.CadData(1, 2)))
+               Assert.Equal(6.62, CDbl(mh.CadData(1, 10)))
+           End Sub)
+    End Sub
+
     ' 選択して移動 (mode 0, WorkStyle 110) of two picked points 1000 apart by 1000: each end moves once.
     <Fact>
     Public Sub MoveOfPickedPointsShiftsEachEndOnce()
