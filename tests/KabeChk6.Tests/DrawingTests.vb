@@ -374,6 +374,23 @@ Public Class DrawingTests
            End Sub)
     End Sub
 
+    ' The axis editor (mode 2) of an outer X axis, as the axis label's click opens it: diagonal axis
+    ' 21 lies past the diagonal table (0 to 20), so it is refused with the message and 0 is stored.
+    <Fact>
+    Public Sub AxisEditorRefusesADiagonalAxisPastTheTable()
+        Ui(Sub()
+               Floor1()
+               mh.SinCount = 1 : mh.SinData(1, 0) = 1 : mh.SinData(1, 8) = 1 : mh.SinData(1, 9) = 1 : mh.SinData(1, 20) = 2
+               mh.GaisyuSinChk = True : mh.WWorkLine = 1 : mh.FromZokuseiHensyu1 = 2
+               Dim z = KabeChk6.My.MyProject.Forms.zokuseihensyu1
+               z.Show()
+               z.Text斜め軸番号１.Text = "21"
+               z.ButtonＯＫ.PerformClick()
+               Assert.Equal(0, CInt(mh.SinData(1, 20)))
+               Assert.False(z.Visible)
+           End Sub)
+    End Sub
+
     ' 選択して移動 (mode 0, WorkStyle 110) of two picked points 1000 apart by 1000: each end moves once.
     <Fact>
     Public Sub MoveOfPickedPointsShiftsEachEndOnce()
