@@ -850,6 +850,7 @@ Partial Public Class insatu
                         BKmemo2 = New System.Drawing.SolidBrush(System.Drawing.Color.Black)
                         '============================================================================================
                         '２０２１／４／３０
+                        btv = ""
                         If mh.CadData(kai, 10) = 1 Then
                             btv = ml.liy
                         ElseIf mh.CadData(kai, 10) = 2 Then
