@@ -390,9 +390,7 @@ TSugi1_1:
                             k = k + 1
                         End If
                     Next i
-                    ' A group id with no rows on this floor also passes, since 0 = 0, and takes a
-                    ' temporary number even though no row moves.
-                    If w2Kaisu = k Then
+                    If w2Kaisu = k And k > 0 Then
                         ma.mh.ItijiTakakuYukaCount = ma.mh.ItijiTakakuYukaCount + 1
                         For WF = 1 To ma.mh.LineCount
                             If ma.mh.CadData(WF, 8) = ma.mh.Kaisu And ma.mh.CadData(WF, 0) = 500 And ma.mh.CadData(WF, 9) = j Then
