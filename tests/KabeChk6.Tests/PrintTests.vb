@@ -189,6 +189,33 @@ Public Class PrintTests
            End Sub)
     End Sub
 
+    ' The wall-line labels of the printed axis-frame plan (図要素描画10 with bta): each label is built
+    ' from its own row, so two labelled lines print the same in either stored order.
+    <Fact>
+    Public Sub WallLineLabelsPrintTheSameInEitherRowOrder()
+        Ui(Sub()
+               Dim rowA = {41, 1000, 1000, 2820, 1000, 0, 1.5, 36, 1, 1, 1}
+               Dim rowB = {41, 1000, 3000, 2820, 3000, 0, 2, 36, 1, 1, 0}
+               Dim drawn As New List(Of Byte())
+               Using p As New KabeChk6.insatu()
+                   SetField(p, "bpn", 1) : SetField(p, "bta", True)
+                   For Each order In {({rowA, rowB}), ({rowB, rowA})}
+                       Array.Clear(mh.CadData, 0, mh.CadData.Length) : mh.LineCount = 2
+                       For i = 1 To 2
+                           For j = 0 To 10 : mh.CadData(i, j) = order(i - 1)(j) : Next
+                       Next
+                       Using page As New Bitmap(200, 200), g = Graphics.FromImage(page), m As New MemoryStream()
+                           g.ScaleTransform(0.05F, 0.05F)
+                           Invoke(p, "図要素描画10", g)
+                           page.Save(m, Imaging.ImageFormat.Png) : drawn.Add(m.ToArray())
+                       End Using
+                   Next
+               End Using
+               mh.LineCount = 0
+               Assert.Equal(drawn(0), drawn(1))
+           End Sub)
+    End Sub
+
     ' The preview's print button prints the document the set handed over (PrintDocument4) to the
     ' default printer, a CUPS PDF queue (.ci/run sets it up).
     <Fact>
