@@ -25,7 +25,7 @@ Partial Public Class maincad
             ' Font height is 500 up to a scaleFactor of 0.04 and shrinks in inverse proportion
             ' above it, truncated by Fix. For example, scaleFactor 0.08 gives Fix(500 * 0.04 /
             ' 0.08) = 250.
-            it3 = Fix(it3 * 0.04 / mh.scaleFactor)
+            it3 = Math.Max(1, Fix(it3 * 0.04 / mh.scaleFactor))
         End If
         myFont = New System.Drawing.Font(ml.Ό, it3, FontStyle.Bold)
         stringF = New StringFormat()
@@ -143,7 +143,7 @@ Partial Public Class maincad
                     ' its counter.
                     it3 = 500
                     If (mh.scaleFactor > 0.04) Then
-                        it3 = Fix(it3 * 0.04 / mh.scaleFactor)
+                        it3 = Math.Max(1, Fix(it3 * 0.04 / mh.scaleFactor))
                     End If
                     myFont.Dispose()
                     myFont = New System.Drawing.Font(ml.Ό, it3, FontStyle.Bold)
