@@ -33,7 +33,7 @@ Partial Public Class maincad
         ' Text keeps the same size on screen when zoomed in. For example, a scaleFactor of 0.08
         ' gives Fix(220 * 0.04 / 0.08) = 110. At 0.04 or less the size stays 220.
         If ma.mh.scaleFactor > 0.04 Then
-            fontSize = Fix(fontSize * 0.04 / ma.mh.scaleFactor)
+            fontSize = Math.Max(1, Fix(fontSize * 0.04 / ma.mh.scaleFactor))
 
         End If
 
