@@ -79,7 +79,7 @@ Partial Public Class maincad
         Dim n As Integer = 220
         ' The label size shrinks with the scale above 0.04: a scale of 0.08 gives 220*0.04/0.08 =
         ' 110.
-        If mh.scaleFactor > 0.04 Then n = Fix(n * 0.04 / mh.scaleFactor)
+        If mh.scaleFactor > 0.04 Then n = Math.Max(1, Fix(n * 0.04 / mh.scaleFactor))
 
         Dim fon As New Font(ml.kty, n, FontStyle.Regular)
         Dim sf As New StringFormat
