@@ -20,7 +20,7 @@ Partial Public Class maincad
         ' example, 0.08 gives Fix(220 * 0.04 / 0.08) = 110.
         TakasaMojiSize = 220
         If mh.scaleFactor > 0.04 Then
-            TakasaMojiSize = Fix(TakasaMojiSize * 0.04 / mh.scaleFactor)
+            TakasaMojiSize = Math.Max(1, Fix(TakasaMojiSize * 0.04 / mh.scaleFactor))
         End If
         MojiFont = New Font(ml.kty(), TakasaMojiSize, FontStyle.Regular)
 
