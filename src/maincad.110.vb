@@ -12,7 +12,7 @@ Partial Public Class maincad
         If mh.scaleFactor > 0.04 Then
             ' Above scale 0.04 the font shrinks in proportion, e.g. scale 0.08 gives 220 * 0.04 /
             ' 0.08 = 110; at or below 0.04 it stays 220.
-            FontSize = Fix(FontSize * 0.04 / mh.scaleFactor)
+            FontSize = Math.Max(1, Fix(FontSize * 0.04 / mh.scaleFactor))
         End If
 
         Dim font1 As New Font(ml.kty(), FontSize, FontStyle.Regular)
