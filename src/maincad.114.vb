@@ -253,7 +253,7 @@ Partial Public Class maincad
         ' scaleFactor of 0.08 gives 250 × 0.04 / 0.08 = 125. At 0.04 or below, the size stays 250.
         If ma.mh.scaleFactor > 0.04 Then
             ' 250 * 0.04 / scaleFactor
-            z = Fix(z * 0.04 / ma.mh.scaleFactor)
+            z = Math.Max(1, Fix(z * 0.04 / ma.mh.scaleFactor))
         End If
         Dim myFont As New Font(ma.ml.Ό(), z, System.Drawing.FontStyle.Regular)
         Dim myPen1 As System.Drawing.Pen
