@@ -66,7 +66,7 @@ Partial Public Class maincad
         ' Above 0.04 the font shrinks in inverse proportion: at 0.08 it is Fix(250*0.04/0.08) =
         ' 125. At or below 0.04 it stays 250.
         If mh.scaleFactor > 0.04 Then
-            fonts = Fix(fonts * 0.04 / mh.scaleFactor)
+            fonts = Math.Max(1, Fix(fonts * 0.04 / mh.scaleFactor))
         End If
         Dim fo1 As New Font(ml.Ό(), fonts, FontStyle.Regular)
         Dim iro1 As New SolidBrush(ColorTranslator.FromOle(RGB(245, 255, 255)))
@@ -176,7 +176,7 @@ Partial Public Class maincad
         Dim i As Integer                    '汎用カウンター
         Dim fonts As Integer = 250          'フォントサイズ
         If mh.scaleFactor > 0.04 Then
-            fonts = Fix(fonts * 0.04 / mh.scaleFactor)
+            fonts = Math.Max(1, Fix(fonts * 0.04 / mh.scaleFactor))
         End If
         Dim fo1 As New Font(ml.Ό(), fonts, FontStyle.Regular)
         Dim yp() As Point = {New Point(-3000, -3000), New Point(-1000, -3000), New Point(-2500, -500)}
