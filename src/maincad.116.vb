@@ -13,7 +13,7 @@ Partial Public Class maincad
         Dim fs As Integer = 250
         ' Above a scale factor of 0.04 the size shrinks in inverse proportion, e.g. 0.08 gives
         ' Fix(250 * 0.04 / 0.08) = 125 and 0.5 gives 20. At 0.04 or below it stays 250.
-        If mh.scaleFactor > 0.04 Then fs = Fix(fs * 0.04 / mh.scaleFactor)
+        If mh.scaleFactor > 0.04 Then fs = Math.Max(1, Fix(fs * 0.04 / mh.scaleFactor))
         ff = New Font(ml.Ό(), fs, FontStyle.Regular)
         Dim b As SolidBrush
         Dim p As Pen
@@ -157,7 +157,7 @@ Partial Public Class maincad
         Dim prePtY() As Integer
         Dim ff As Font
         Dim fs As Integer = 250
-        If mh.scaleFactor > 0.04 Then fs = Fix(fs * 0.04 / mh.scaleFactor)
+        If mh.scaleFactor > 0.04 Then fs = Math.Max(1, Fix(fs * 0.04 / mh.scaleFactor))
         ff = New Font(ml.Ό(), fs, FontStyle.Regular)
         Dim b As SolidBrush
         Dim p As Pen
@@ -260,7 +260,7 @@ Partial Public Class maincad
         Dim prePtY() As Integer
         Dim ff As Font
         Dim fs As Integer = 250
-        If mh.scaleFactor > 0.04 Then fs = Fix(fs * 0.04 / mh.scaleFactor)
+        If mh.scaleFactor > 0.04 Then fs = Math.Max(1, Fix(fs * 0.04 / mh.scaleFactor))
         ff = New Font(ml.Ό(), fs, FontStyle.Regular)
         Dim b As SolidBrush
         Dim p As Pen
