@@ -17,7 +17,7 @@ Partial Public Class maincad
         ' keeps a steady size on screen; for example, scaleFactor 0.08 gives 125. Fix truncates
         ' the result.
         If mh.scaleFactor > 0.04 Then
-            ishj = Fix(ishj * 0.04 / mh.scaleFactor)
+            ishj = Math.Max(1, Fix(ishj * 0.04 / mh.scaleFactor))
         End If
         Dim iehj As New System.Drawing.Font(ml.Ό, ishj, System.Drawing.FontStyle.Regular)
         Dim inhj As System.Drawing.SolidBrush
@@ -157,7 +157,7 @@ Partial Public Class maincad
         Dim illhm As Integer
         Dim ishm As Integer = 250
         If mh.scaleFactor > 0.04 Then
-            ishm = Fix(ishm * 0.04 / mh.scaleFactor)
+            ishm = Math.Max(1, Fix(ishm * 0.04 / mh.scaleFactor))
         End If
         Dim iehm As New System.Drawing.Font(ml.Ό, ishm, System.Drawing.FontStyle.Regular)
         Dim inhm As System.Drawing.SolidBrush
