@@ -31,7 +31,7 @@ Partial Public Class maincad
         mojiSize = 300
         '文字の大きさ補正
         If ma.mh.scaleFactor > 0.04 Then
-            mojiSize = Fix(mojiSize * 0.04 / ma.mh.scaleFactor)
+            mojiSize = Math.Max(1, Fix(mojiSize * 0.04 / ma.mh.scaleFactor))
         End If
 
         MyFont = New System.Drawing.Font(ma.ml.kty, mojiSize, System.Drawing.FontStyle.Bold)
@@ -326,7 +326,7 @@ Partial Public Class maincad
         mojiSize = 300
         '文字の大きさ補正
         If ma.mh.scaleFactor > 0.04 Then
-            mojiSize = Fix(mojiSize * 0.04 / ma.mh.scaleFactor)
+            mojiSize = Math.Max(1, Fix(mojiSize * 0.04 / ma.mh.scaleFactor))
 
         End If
 
