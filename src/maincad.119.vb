@@ -27,7 +27,7 @@ Partial Public Class maincad
         ' Above 0.04 the size shrinks so that fontSize × scaleFactor stays near 12. For example,
         ' 0.08 gives Fix(300 × 0.04 / 0.08) = 150. At or below 0.04 the size stays 300.
         If ma.mh.scaleFactor > 0.04 Then
-            fontSize = Fix(fontSize * 0.04 / ma.mh.scaleFactor)
+            fontSize = Math.Max(1, Fix(fontSize * 0.04 / ma.mh.scaleFactor))
         End If
         labelFont = New System.Drawing.Font(ma.ml.kty(), fontSize, System.Drawing.FontStyle.Bold)
 
