@@ -199,7 +199,7 @@ Partial Public Class maincad
         ' as at 0.04, e.g. 150 units at 0.08. Below 0.04 it stays 300 units and shrinks on screen.
         Dim Foeyl As Integer = 300
         If mh.scaleFactor > 0.04 Then
-            Foeyl = Fix(Foeyl * 0.04 / mh.scaleFactor)
+            Foeyl = Math.Max(1, Fix(Foeyl * 0.04 / mh.scaleFactor))
         End If
 
         Dim drawFont As Font = New Font(ml.Ό(), Foeyl, System.Drawing.FontStyle.Regular)
@@ -209,7 +209,7 @@ Partial Public Class maincad
         ZOOMG.ScaleTransform(1.0F, -1.0F)
         Foeyl = 250
         If mh.scaleFactor > 0.04 Then
-            Foeyl = Fix(Foeyl * 0.04 / mh.scaleFactor)
+            Foeyl = Math.Max(1, Fix(Foeyl * 0.04 / mh.scaleFactor))
         End If
         drawFont.Dispose()
         drawFont = New Font(ml.kty(), Foeyl, System.Drawing.FontStyle.Regular)
@@ -291,7 +291,7 @@ Partial Public Class maincad
 
             Dim ms As Integer = 14
             ' 14 px in drawing units, so the area text keeps its screen size as the zoom changes.
-            ms = Int(ms / mh.scaleFactor)
+            ms = Math.Max(1, Int(ms / mh.scaleFactor))
             drawFont.Dispose()
             drawFont = New Font(ml.kty(), ms, System.Drawing.FontStyle.Bold)
             If mh.JikuHyoji = 1 Then
@@ -335,7 +335,7 @@ Partial Public Class maincad
         Else
             Foeyl = 200
             If mh.scaleFactor > 0.04 Then
-                Foeyl = Fix(Foeyl * 0.04 / mh.scaleFactor)
+                Foeyl = Math.Max(1, Fix(Foeyl * 0.04 / mh.scaleFactor))
             End If
 
             drawFont.Dispose()
