@@ -108,7 +108,7 @@ Partial Public Class maincad
         ' This keeps text at 12 px on screen once the scale passes 0.04. At scale 0.08 the size is
         ' 300 * 0.04 / 0.08 = 150.
         fontSize = 300
-        If ma.mh.scaleFactor > 0.04 Then fontSize = CInt(Fix(fontSize * 0.04 / ma.mh.scaleFactor))
+        If ma.mh.scaleFactor > 0.04 Then fontSize = CInt(Math.Max(1, Fix(fontSize * 0.04 / ma.mh.scaleFactor)))
         fnt = New Font(ma.ml.Ό(), fontSize, FontStyle.Regular)
 
         strFormat = New StringFormat
@@ -118,7 +118,7 @@ Partial Public Class maincad
         inz.ScaleTransform(1, -1)
 
         fontSize = 250
-        If ma.mh.scaleFactor > 0.04 Then fontSize = CInt(Fix(fontSize * 0.04 / ma.mh.scaleFactor))
+        If ma.mh.scaleFactor > 0.04 Then fontSize = CInt(Math.Max(1, Fix(fontSize * 0.04 / ma.mh.scaleFactor)))
         If fnt IsNot Nothing Then fnt.Dispose()
         fnt = New Font(ma.ml.kty(), fontSize, FontStyle.Regular)
 
@@ -209,7 +209,7 @@ Partial Public Class maincad
             Dim greenBrush As New SolidBrush(ColorTranslator.FromOle(RGB(0, 125, 0)))
 
             ' This is a fixed 14 px on screen, with no 0.04 threshold.
-            fontSize = CInt(Int(14.0# / ma.mh.scaleFactor))
+            fontSize = CInt(Math.Max(1, Int(14.0# / ma.mh.scaleFactor)))
             If fnt IsNot Nothing Then fnt.Dispose()
             fnt = New Font(ma.ml.kty(), fontSize, FontStyle.Bold)
 
@@ -283,7 +283,7 @@ L1:
         End If
 
         fontSize = 200
-        If ma.mh.scaleFactor > 0.04 Then fontSize = CInt(Fix(fontSize * 0.04 / ma.mh.scaleFactor))
+        If ma.mh.scaleFactor > 0.04 Then fontSize = CInt(Math.Max(1, Fix(fontSize * 0.04 / ma.mh.scaleFactor)))
         If fnt IsNot Nothing Then fnt.Dispose()
         fnt = New Font(ma.ml.kty(), fontSize, FontStyle.Regular)
 
