@@ -32,10 +32,10 @@ Partial Public Class maincad
         Dim s As System.Drawing.SizeF
         ' Below 0.04, including zero and negative scale factors, the size stays 200. Above 0.04 it
         ' shrinks in inverse proportion and Fix truncates: 0.08 gives 100, and 0.3 gives
-        ' Fix(26.67) = 26. scaleFactor must stay at or below 8, because above that Fix yields 0
-        ' and Font needs a size above zero.
+        ' Fix(26.67) = 26. Above 8 Fix yields 0, and Font needs a size above zero, so the size is
+        ' raised to at least 1.
         If mh.scaleFactor > 0.04 Then
-            fsize = Fix(fsize * 0.04 / mh.scaleFactor)
+            fsize = Math.Max(1, Fix(fsize * 0.04 / mh.scaleFactor))
         End If
 
         ' Font(String, Single, FontStyle) takes its size in points.
