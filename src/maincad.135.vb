@@ -44,7 +44,7 @@ Partial Public Class maincad
         ' 0.08 gives Fix(200*0.04/0.08) = 100.
         no = 200
         If ma.mh.scaleFactor > 0.04 Then
-            no = Fix(no * 0.04 / ma.mh.scaleFactor)   '倍率補正
+            no = Math.Max(1, Fix(no * 0.04 / ma.mh.scaleFactor))   '倍率補正
         End If
         fnt = New System.Drawing.Font(ma.ml.kty, no, FontStyle.Regular)
         gf = New StringFormat()
