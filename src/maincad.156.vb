@@ -230,7 +230,7 @@ Partial Public Class maincad
         ' The font shrinks in inverse proportion above 0.04; for example scaleFactor 0.08 gives
         ' Fix(200 * 0.04 / 0.08) = 100.
         If mh.scaleFactor > 0.04 Then
-            ksize = Fix(ksize * 0.04 / mh.scaleFactor)
+            ksize = Math.Max(1, Fix(ksize * 0.04 / mh.scaleFactor))
         End If
         f1 = New Font(ml.kty, ksize, FontStyle.Regular)
         StrFm = New StringFormat
