@@ -20,7 +20,7 @@ Partial Public Class maincad
         Dim fontSize As Integer = 300
         ' Above 0.04 the font shrinks in proportion to the scale, e.g. scaleFactor 0.08 gives 300
         ' * 0.04 / 0.08 = 150.
-        If mh.scaleFactor > 0.04 Then fontSize = Fix(fontSize * 0.04 / mh.scaleFactor)
+        If mh.scaleFactor > 0.04 Then fontSize = Math.Max(1, Fix(fontSize * 0.04 / mh.scaleFactor))
         lblFont = New Font(ml.kty, fontSize, FontStyle.Bold)
         Dim lblX, lblY As Single
 
@@ -181,7 +181,7 @@ Partial Public Class maincad
         Dim bottomY, topY, idx As Integer
 
         Dim fontSize As Integer = 300
-        If mh.scaleFactor > 0.04 Then fontSize = Fix(fontSize * 0.04 / mh.scaleFactor)
+        If mh.scaleFactor > 0.04 Then fontSize = Math.Max(1, Fix(fontSize * 0.04 / mh.scaleFactor))
         lblFont = New Font(ml.kty, fontSize, FontStyle.Bold)
         Dim lblX, lblY As Single
 
