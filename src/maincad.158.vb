@@ -14,7 +14,7 @@ Partial Public Class maincad
         If ma.mh.scaleFactor > 0.04 Then
             ' Font height shrinks as the zoom grows past 0.04. For example, scaleFactor 0.08 gives
             ' 300 * 0.04 / 0.08 = 150.
-            jf = Fix(jf * 0.04 / ma.mh.scaleFactor)
+            jf = Math.Max(1, Fix(jf * 0.04 / ma.mh.scaleFactor))
         End If
 
         jb = New Font(ma.ml.kty, jf, FontStyle.Bold)
