@@ -18,7 +18,7 @@ Partial Public Class maincad
         ' The label font is 300 pt up to scaleFactor 0.04 and shrinks inversely above it, so its
         ' size on screen stays fixed. At scaleFactor 0.08 it becomes 150 pt.
         If mh.scaleFactor > 0.04 Then
-            jk = Fix(jk * 0.04 / mh.scaleFactor)
+            jk = Math.Max(1, Fix(jk * 0.04 / mh.scaleFactor))
         Else
         End If
         jf = New System.Drawing.Font(ml.kty, jk, FontStyle.Bold)
