@@ -876,7 +876,7 @@ L1:
             ' Above scale 0.04 the size shrinks in inverse proportion, so size × scaleFactor stays
             ' constant. For example, 300 at 0.08 becomes 150.
             If mh.scaleFactor > 0.04 Then
-                chk = Fix((chk * 0.04 / mh.scaleFactor))
+                chk = Math.Max(1, Fix((chk * 0.04 / mh.scaleFactor)))
             End If
             font = New Font(ml.Ό, chk, FontStyle.Regular)
             stft = New StringFormat
@@ -901,7 +901,7 @@ L1:
             '上下寸法
             chk = 250
             If mh.scaleFactor > 0.04 Then
-                chk = Fix(chk * 0.04 / mh.scaleFactor)
+                chk = Math.Max(1, Fix(chk * 0.04 / mh.scaleFactor))
             End If
             font.Dispose()
             font = New Font(ml.kty, chk, FontStyle.Regular)
@@ -927,7 +927,7 @@ L1:
                 iny.DrawString(texts, font, Brushes.Red, sx, sy)
                 chk = 350
                 If mh.scaleFactor > 0.04 Then
-                    chk = Fix(chk * 0.04 / mh.scaleFactor)
+                    chk = Math.Max(1, Fix(chk * 0.04 / mh.scaleFactor))
                 End If
                 font.Dispose()
                 font = New Font(ml.kty, chk, FontStyle.Regular)
@@ -952,7 +952,7 @@ L1:
 
             chk = 200
             If mh.scaleFactor > 0.04 Then
-                chk = Fix(chk * 0.04 / mh.scaleFactor)
+                chk = Math.Max(1, Fix(chk * 0.04 / mh.scaleFactor))
             End If
             font.Dispose()
             font = New Font(ml.kty, chk, FontStyle.Regular)
