@@ -35,7 +35,7 @@ Partial Public Class maincad
         ' The label size shrinks in inverse proportion once scaleFactor passes 0.04. For example,
         ' at 0.08 it is Fix(300 * 0.04 / 0.08) = 150.
         If mh.scaleFactor > 0.04 Then
-            bsize = Fix(bsize * 0.04 / mh.scaleFactor)
+            bsize = Math.Max(1, Fix(bsize * 0.04 / mh.scaleFactor))
         End If
 
         fo = New Drawing.Font(ml.kty, bsize, FontStyle.Regular)
