@@ -481,7 +481,7 @@ Partial Public Class maincad
         fontH = 250
         ' The font is 250 at a scaleFactor of 0.04 or less and shrinks in inverse proportion above
         ' it. For example, 0.08 gives Fix(250*0.04/0.08)=125.
-        If scaleFactor > 0.04 Then fontH = Fix(fontH * 0.04 / scaleFactor)
+        If scaleFactor > 0.04 Then fontH = Math.Max(1, Fix(fontH * 0.04 / scaleFactor))
         mojifonto = New System.Drawing.Font(ml.kty, fontH, FontStyle.Regular)
         sf = New StringFormat
         ' Flips Y for the labels, so every label Y below is negated. The same flip further down
