@@ -22,7 +22,7 @@ Partial Public Class maincad
         ' Font size stays 250 up to a scale factor of 0.04 and shrinks in proportion above it. For
         ' example, at a scale of 0.08 it is Fix(250*0.04/0.08) = 125.
         If ma.mh.scaleFactor > 0.04 Then
-            ssjy = Fix(ssjy * 0.04 / ma.mh.scaleFactor)
+            ssjy = Math.Max(1, Fix(ssjy * 0.04 / ma.mh.scaleFactor))
         End If
 
         fonts1 = New System.Drawing.Font(ma.ml.font(), ssjy, System.Drawing.FontStyle.Regular)
