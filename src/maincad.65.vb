@@ -31,9 +31,9 @@ Partial Public Class maincad
         Dim ipw As Integer = 250
         ' Above a scale factor of 0.04 the label size shrinks in proportion: 0.08 gives 125 and
         ' 0.1 gives 100. Above 10 the result falls below 1 and Fix gives 0, which the Font
-        ' constructor rejects with an ArgumentException.
+        ' constructor rejects, so the size is raised to at least 1.
         If mh.scaleFactor > 0.04 Then
-            ipw = Fix(ipw * 0.04 / mh.scaleFactor)
+            ipw = Math.Max(1, Fix(ipw * 0.04 / mh.scaleFactor))
         End If
         Dim myFont As New System.Drawing.Font(ml.Ό(), ipw, FontStyle.Regular)
         Dim sf As New StringFormat
