@@ -24,7 +24,7 @@ Partial Public Class maincad
         Dim Ft As System.Drawing.Font
         ' Above a scaleFactor of 0.04 the font shrinks in proportion. For example, 0.08 gives
         ' Fix(220*0.04/0.08) = 110, while 0.04 or less keeps 220.
-        If mh.scaleFactor > 0.04 Then WF = Fix(WF * 0.04 / mh.scaleFactor)
+        If mh.scaleFactor > 0.04 Then WF = Math.Max(1, Fix(WF * 0.04 / mh.scaleFactor))
         Ft = New System.Drawing.Font(ml.kty, WF, System.Drawing.FontStyle.Regular)
         Dim Ns As New System.Drawing.StringFormat
         Pn.DashStyle = Drawing2D.DashStyle.Solid
@@ -351,7 +351,7 @@ JUChk1:
             WF = 500
             ' The label font starts at 500 and shrinks the same way. For example, a scaleFactor of
             ' 0.08 gives 250.
-            If mh.scaleFactor > 0.04 Then WF = Fix(WF * 0.04 / mh.scaleFactor)
+            If mh.scaleFactor > 0.04 Then WF = Math.Max(1, Fix(WF * 0.04 / mh.scaleFactor))
             Ft.Dispose()
             Ft = New System.Drawing.Font(ml.Ό(), WF, System.Drawing.FontStyle.Bold)
 
@@ -431,7 +431,7 @@ JUChk1:
 
             '' 文字の描画
             WF = 500
-            If mh.scaleFactor > 0.04 Then WF = Fix(WF * 0.04 / mh.scaleFactor)
+            If mh.scaleFactor > 0.04 Then WF = Math.Max(1, Fix(WF * 0.04 / mh.scaleFactor))
             Ft.Dispose()
             Ft = New System.Drawing.Font(ml.Ό(), WF, System.Drawing.FontStyle.Bold)
 
@@ -678,7 +678,7 @@ WAChk1:
             End If
 
             WF = 220
-            If mh.scaleFactor > 0.04 Then WF = Fix(WF * 0.04 / mh.scaleFactor)
+            If mh.scaleFactor > 0.04 Then WF = Math.Max(1, Fix(WF * 0.04 / mh.scaleFactor))
             Ft.Dispose()
             Ft = New System.Drawing.Font(ml.kty, WF, System.Drawing.FontStyle.Regular)
 
