@@ -235,7 +235,7 @@ kake_kanry:
 
         ' The font shrinks as scale grows: scaleFactor 0.08 gives 250 * 0.04 / 0.08 = 125.
         If mh.scaleFactor > 0.04 Then
-            daim1 = Fix(daim1 * 0.04 / mh.scaleFactor)
+            daim1 = Math.Max(1, Fix(daim1 * 0.04 / mh.scaleFactor))
         End If
         Font = New System.Drawing.Font(ml.GetFontName(), daim1, FontStyle.Regular)    '文字ﾌｫﾝﾄ、サイズ、スタイル書き込み
 
