@@ -15,7 +15,7 @@ Partial Public Class maincad
         ' Text stays 250 up to scale 0.04 and shrinks in proportion above it; at scale 0.08 it is
         ' Fix(250 * 0.04 / 0.08) = 125.
         If ma.mh.scaleFactor > 0.04 Then
-            Kadomoji = Fix(Kadomoji * 0.04 / ma.mh.scaleFactor)
+            Kadomoji = Math.Max(1, Fix(Kadomoji * 0.04 / ma.mh.scaleFactor))
 
         End If
 
