@@ -40,7 +40,7 @@ Partial Public Class maincad
         ' gives shu = 250 and 0.1 gives 200; at or below 0.04 it stays 500.
         If (mh.scaleFactor > 0.04) Then
 
-            shu = Fix(shu * 0.04 / mh.scaleFactor)
+            shu = Math.Max(1, Fix(shu * 0.04 / mh.scaleFactor))
 
         End If
 
@@ -223,7 +223,7 @@ Partial Public Class maincad
                     shu = 500
 
                     If (mh.scaleFactor > 0.04) Then
-                        shu = Fix(shu * 0.04 / mh.scaleFactor)
+                        shu = Math.Max(1, Fix(shu * 0.04 / mh.scaleFactor))
                     End If
 
                     drawFont.Dispose()
@@ -253,7 +253,7 @@ Partial Public Class maincad
                         shu = 400
 
                         If (mh.scaleFactor > 0.04) Then
-                            shu = Fix(shu * 0.04 / mh.scaleFactor)
+                            shu = Math.Max(1, Fix(shu * 0.04 / mh.scaleFactor))
                         End If
 
                         drawFont.Dispose()
@@ -418,7 +418,7 @@ Partial Public Class maincad
                     shu = 500
 
                     If (mh.scaleFactor > 0.04) Then
-                        shu = Fix(shu * 0.04 / mh.scaleFactor)
+                        shu = Math.Max(1, Fix(shu * 0.04 / mh.scaleFactor))
                     End If
 
                     drawFont.Dispose()
@@ -445,7 +445,7 @@ Partial Public Class maincad
                         shu = 400
 
                         If (mh.scaleFactor > 0.04) Then
-                            shu = Fix(shu * 0.04 / mh.scaleFactor)
+                            shu = Math.Max(1, Fix(shu * 0.04 / mh.scaleFactor))
                         End If
 
                         drawFont.Dispose()
