@@ -23,7 +23,7 @@ Partial Public Class maincad
         ' Fix truncates to 166.
         Dim fFontSize As Integer = 250
         If mh.scaleFactor > 0.04 Then
-            fFontSize = Fix(fFontSize * 0.04 / mh.scaleFactor)
+            fFontSize = Math.Max(1, Fix(fFontSize * 0.04 / mh.scaleFactor))
         End If
         sFont = New System.Drawing.Font(ml.GetFontName(), fFontSize, FontStyle.Regular)
         Dim sBrush As SolidBrush
