@@ -28,10 +28,9 @@ Partial Public Class maincad
 
         honmojut = 250
         ' Keeps size × scaleFactor near 10 once the scale passes 0.04. For example, 0.08 gives
-        ' Fix(125) = 125 and 0.5 gives 20. At or below 0.04 the size stays 250. scaleFactor must
-        ' stay at or below 10 for the size to be at least 1, and this runs before On Error Resume
-        ' Next.
-        If ma.mh.scaleFactor > 0.04 Then honmojut = Fix(honmojut * 0.04 / ma.mh.scaleFactor)
+        ' Fix(125) = 125 and 0.5 gives 20. At or below 0.04 the size stays 250. Above 10 Fix gives
+        ' 0, so the size is raised to at least 1.
+        If ma.mh.scaleFactor > 0.04 Then honmojut = Math.Max(1, Fix(honmojut * 0.04 / ma.mh.scaleFactor))
 
         ' One font is shared by all room names in this call.
         Dim da As New Font(ma.ml.tateFontName(), honmojut, FontStyle.Regular)
