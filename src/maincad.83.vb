@@ -22,7 +22,7 @@ Partial Public Class maincad
         ' example, 0.08 gives 250 and 0.1 gives 200, and Fix drops any fraction.
         FontSize = 500
         If mh.scaleFactor > 0.04 Then
-            FontSize = Fix(FontSize * 0.04 / mh.scaleFactor)
+            FontSize = Math.Max(1, Fix(FontSize * 0.04 / mh.scaleFactor))
         End If
         ftn = New Font(ml.Ό, FontSize, FontStyle.Bold)
 
@@ -179,7 +179,7 @@ Partial Public Class maincad
                     iny.ScaleTransform(1.0F, -1.0F)
                     FontSize = 500
                     If mh.scaleFactor > 0.04 Then
-                        FontSize = Fix(FontSize * 0.04 / mh.scaleFactor)
+                        FontSize = Math.Max(1, Fix(FontSize * 0.04 / mh.scaleFactor))
                     End If
                     ftn.Dispose()
                     ftn = New Font(ml.Ό, FontSize, FontStyle.Bold)
@@ -296,7 +296,7 @@ Partial Public Class maincad
                     iny.ScaleTransform(1.0F, -1.0F)
                     FontSize = 500
                     If mh.scaleFactor > 0.04 Then
-                        FontSize = Fix(FontSize * 0.04 / mh.scaleFactor)
+                        FontSize = Math.Max(1, Fix(FontSize * 0.04 / mh.scaleFactor))
                     End If
                     ftn.Dispose()
                     ftn = New Font(ml.Ό, FontSize, FontStyle.Bold)
