@@ -34,7 +34,7 @@ Partial Public Class maincad
         ' The label size shrinks as scaleFactor grows past 0.04. For example, a scaleFactor of
         ' 0.08 gives Fix(250 * 0.04 / 0.08) = 125.
         If mh.scaleFactor > 0.04 Then
-            hj = Fix(hj * 0.04 / mh.scaleFactor)
+            hj = Math.Max(1, Fix(hj * 0.04 / mh.scaleFactor))
         End If
         Fnt = New Font(ml.Ό(), hj, FontStyle.Regular)
 
