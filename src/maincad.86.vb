@@ -22,7 +22,7 @@ Partial Public Class maincad
         ' The font size is 500 at scale 0.04 or below and shrinks in inverse proportion above it.
         ' For example, scaleFactor 0.08 gives 250.
         If mh.scaleFactor > 0.04 Then
-            insizex = Fix(insizex * 0.04 / mh.scaleFactor)
+            insizex = Math.Max(1, Fix(insizex * 0.04 / mh.scaleFactor))
         End If
         inFont = New Font(ml.Ό(), insizex, FontStyle.Bold)
 
@@ -77,7 +77,7 @@ Partial Public Class maincad
         Dim ipRec As Rectangle
         insizex = 250
         If mh.scaleFactor > 0.04 Then
-            insizex = Fix(insizex * 0.04 / mh.scaleFactor)
+            insizex = Math.Max(1, Fix(insizex * 0.04 / mh.scaleFactor))
         End If
         inFont = New Font(ml.Ό(), insizex, FontStyle.Regular)
         Dim soloPopFormat As New StringFormat
