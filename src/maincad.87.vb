@@ -22,7 +22,7 @@ Partial Public Class maincad
         Dim sngFontsize As Integer = 250
         ' The label shrinks as scaleFactor grows past 4/100. For example, scaleFactor 0.08 gives
         ' Fix(250 * 0.04 / 0.08) = 125.
-        If ma.mh.scaleFactor > 4 / 100 Then sngFontsize = Fix(sngFontsize * (4 / 100) / ma.mh.scaleFactor)
+        If ma.mh.scaleFactor > 4 / 100 Then sngFontsize = Math.Max(1, Fix(sngFontsize * (4 / 100) / ma.mh.scaleFactor))
         strFont = New System.Drawing.Font(ma.ml.Ό(), sngFontsize, _
                                  System.Drawing.FontStyle.Regular)
 
