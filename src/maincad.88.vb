@@ -26,7 +26,7 @@ Partial Public Class maincad
         ' Fix drops the fraction. Example: a scale factor of 0.1 gives Fix(100) = 100, and 0.3
         ' gives Fix(33.3) = 33. At 0.04 or below the size stays 250.
         If ma.mh.scaleFactor > 0.04 Then
-            fsize = Fix(fsize * 0.04 / ma.mh.scaleFactor)
+            fsize = Math.Max(1, Fix(fsize * 0.04 / ma.mh.scaleFactor))
         End If
 
         ' The size is in points, the default unit of this Font constructor.
