@@ -17,7 +17,7 @@ Partial Public Class maincad
         If ma.mh.scaleFactor > 0.04 Then
             ' The label font shrinks in proportion to zoom-out. At 0.04 or below it stays at 250;
             ' at 0.08 it is Fix(250 * 0.04 / 0.08) = 125.
-            jfs = Fix(jfs * 0.04 / ma.mh.scaleFactor)
+            jfs = Math.Max(1, Fix(jfs * 0.04 / ma.mh.scaleFactor))
         Else
 
         End If
