@@ -17,7 +17,7 @@ Partial Public Class maincad
         fSi = 250
         ' The font only shrinks above a scaleFactor of 0.04, e.g. at 0.08 the size is Fix(250 *
         ' 0.04 / 0.08) = 125.
-        If ma.mh.scaleFactor > 0.04 Then fSi = Fix(fSi * 0.04 / ma.mh.scaleFactor)
+        If ma.mh.scaleFactor > 0.04 Then fSi = Math.Max(1, Fix(fSi * 0.04 / ma.mh.scaleFactor))
         fnt = New Font(ma.ml.Ό() _
                        , fSi, FontStyle.Regular)
         sHndl = New StringFormat
