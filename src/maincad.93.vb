@@ -32,7 +32,7 @@ Partial Public Class maincad
         ' The text shrinks as the scale grows past 0.04. For example, a scale of 0.08 gives
         ' Fix(250 * 0.04 / 0.08) = 125. At 0.04 or below the size stays 250.
         If ma.mh.scaleFactor > 0.04 Then
-            HyojiSize = Fix(HyojiSize * 0.04 / ma.mh.scaleFactor)
+            HyojiSize = Math.Max(1, Fix(HyojiSize * 0.04 / ma.mh.scaleFactor))
         End If
         Dim hfont As New Font(ma.ml.Ό(), HyojiSize, FontStyle.Regular)
         Dim sf As New StringFormat
