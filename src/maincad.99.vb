@@ -34,7 +34,7 @@ Partial Public Class maincad
 
         ' Labels shrink in proportion once scaleFactor is above 0.04. For example, 0.08 gives
         ' Fix(220 * 0.04 / 0.08) = 110, so text keeps the same size on screen when zoomed out.
-        If mh.scaleFactor > 0.04 Then fsize = Fix(fsize * 0.04 / mh.scaleFactor)
+        If mh.scaleFactor > 0.04 Then fsize = Math.Max(1, Fix(fsize * 0.04 / mh.scaleFactor))
         jmojifont = New Font(ml.kty, fsize, FontStyle.Regular)
         sf = New StringFormat
 
