@@ -155,7 +155,7 @@ Partial Public Class SetugoKekka
     End Sub
 
 
-    Private Sub B2(ByVal a As System.Object, ByVal b As System.EventArgs) Handles Button前頁.Click
+    Private Sub B2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button前頁.Click
         ' The scroll reset puts the new page at the top of Panel1 before jjw runs.
         If jjk > 1 Then
             jjk -= 1
@@ -163,7 +163,7 @@ Partial Public Class SetugoKekka
             jjw()
         End If
     End Sub
-    Private Sub B3(ByVal a As System.Object, ByVal b As System.EventArgs) Handles Button次頁.Click
+    Private Sub B3(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button次頁.Click
         ' With 45 rows, page 2 can advance (45 > 40), but page 3 cannot (45 > 60 is false).
         If ListBox4.Items.Count > jjk * 20 Then
             jjk += 1

@@ -1,7 +1,7 @@
 Partial Public Class betakiso
     Inherits System.Windows.Forms.Form
 
-    Private Sub Radio表示プレビュー_CheckedChanged(ByVal ak As System.Object, ByVal al As System.EventArgs) Handles Radio表示プレビュー.CheckedChanged
+    Private Sub Radio表示プレビュー_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio表示プレビュー.CheckedChanged
         ' Reads the print radio, not the preview one. When printing is off, the copy count is
         ' reset to 1 so a stale count isn't kept.
         If Radio表示印刷.Checked = True Then
@@ -15,14 +15,14 @@ Partial Public Class betakiso
             Label334.Enabled = False
         End If
     End Sub
-    Private Sub Checkベタ基礎頁印刷_CheckedChanged(ByVal ak As System.Object, ByVal al As System.EventArgs) Handles Checkベタ基礎頁印刷.CheckedChanged
+    Private Sub Checkベタ基礎頁印刷_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Checkベタ基礎頁印刷.CheckedChanged
         If Checkベタ基礎頁印刷.Checked = True Then
             mh.ベタ基礎印刷頁有 = True
         Else
             mh.ベタ基礎印刷頁有 = False
         End If
     End Sub
-    Private Sub Button風圧粗度内容登録_Click(ByVal ak As System.Object, ByVal al As System.EventArgs) Handles Button風圧粗度内容登録.Click
+    Private Sub Button風圧粗度内容登録_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button風圧粗度内容登録.Click
         ' Settings slots 130 and 131 are written only on Yes. If no roughness radio is checked,
         ' 130 keeps its old value, while 131 is still overwritten.
         If MessageBox.Show(ml.ΣΥ(), ml.kfm(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.Yes Then
@@ -38,12 +38,12 @@ Partial Public Class betakiso
             mh.KankyoSettei(131) = Combo風圧粗度風速.Text
         End If
     End Sub
-    Private Sub Buttonベタ基礎支持力_Click(ByVal ak As System.Object, ByVal al As System.EventArgs) Handles Buttonベタ基礎支持力.Click
+    Private Sub Buttonベタ基礎支持力_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Buttonベタ基礎支持力.Click
         If MessageBox.Show(ml.ΣΤ(), ml.kfm(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.Yes Then
             mh.KankyoSettei(134) = Text許容支持力度.Text
         End If
     End Sub
-    Private Sub Button建物高h0h1_Click(ByVal ak As System.Object, ByVal al As System.EventArgs) Handles Button建物高h0h1.Click
+    Private Sub Button建物高h0h1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button建物高h0h1.Click
         ' The warning shows only when both heights are empty. If just one is filled, both are
         ' saved, including the empty one.
         If Text水平建物h0.Text = "" And Text水平建物h1.Text = "" Then
@@ -55,25 +55,25 @@ Partial Public Class betakiso
             End If
         End If
     End Sub
-    Private Sub Combo基礎梁主筋強度_SelectedIndexChanged(ByVal ak As Object, ByVal al As System.EventArgs) Handles Combo基礎梁主筋強度.SelectedIndexChanged, Combo基礎梁STP筋強度.SelectedIndexChanged, Combo基礎梁Fc.SelectedIndexChanged
+    Private Sub Combo基礎梁主筋強度_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Combo基礎梁主筋強度.SelectedIndexChanged, Combo基礎梁STP筋強度.SelectedIndexChanged, Combo基礎梁Fc.SelectedIndexChanged
         If big = False Then tao()
     End Sub
-    Private Sub Text基礎梁寸法_TextChanged(ByVal ak As Object, ByVal al As System.EventArgs) Handles Text基礎梁寸法.TextChanged, Text基礎梁寸法a1.TextChanged, Text基礎梁寸法a2.TextChanged, Text基礎梁寸法a3.TextChanged, Text基礎梁寸法L3.TextChanged, Text基礎梁高.TextChanged, Text基礎梁巾.TextChanged, Text基礎梁荷重w3.TextChanged, Text基礎梁荷重w2.TextChanged, Text基礎梁荷重w1.TextChanged
+    Private Sub Text基礎梁寸法_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text基礎梁寸法.TextChanged, Text基礎梁寸法a1.TextChanged, Text基礎梁寸法a2.TextChanged, Text基礎梁寸法a3.TextChanged, Text基礎梁寸法L3.TextChanged, Text基礎梁高.TextChanged, Text基礎梁巾.TextChanged, Text基礎梁荷重w3.TextChanged, Text基礎梁荷重w2.TextChanged, Text基礎梁荷重w1.TextChanged
         If big = False Then tao()
     End Sub
-    Private Sub Text接地圧_TextChanged(ByVal ak As Object, ByVal al As System.EventArgs) Handles Text接地圧上屋重量1.TextChanged, Text接地圧上屋重量2.TextChanged, Text接地圧スラブ厚.TextChanged, Text許容支持力度.TextChanged
+    Private Sub Text接地圧_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text接地圧上屋重量1.TextChanged, Text接地圧上屋重量2.TextChanged, Text接地圧スラブ厚.TextChanged, Text許容支持力度.TextChanged
         If bie = False Then taa()
     End Sub
-    Private Sub Textスラブ断面三_TextChanged(ByVal ak As Object, ByVal al As System.EventArgs) Handles Textスラブ断面短辺長.TextChanged, Textスラブ断面長辺長.TextChanged, Textスラブ断面厚.TextChanged
+    Private Sub Textスラブ断面三_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Textスラブ断面短辺長.TextChanged, Textスラブ断面長辺長.TextChanged, Textスラブ断面厚.TextChanged
         If bif = False Then szw()
     End Sub
-    Private Sub Text係数_TextChanged(ByVal ak As Object, ByVal al As System.EventArgs) Handles Text係数My2.TextChanged, Text係数My1.TextChanged, Text係数Mx2.TextChanged, Text係数Mx1.TextChanged, Textスラブ断面WL.TextChanged, Textスラブ断面Wh.TextChanged
+    Private Sub Text係数_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text係数My2.TextChanged, Text係数My1.TextChanged, Text係数Mx2.TextChanged, Text係数Mx1.TextChanged, Textスラブ断面WL.TextChanged, Textスラブ断面Wh.TextChanged
         If bif = False Then szy()
     End Sub
-    Private Sub Comboスラブ断面鉄筋強度_SelectedIndexChanged(ByVal ak As Object, ByVal al As System.EventArgs) Handles Comboスラブ断面鉄筋強度.SelectedIndexChanged, Comboスラブ断面Fc.SelectedIndexChanged
+    Private Sub Comboスラブ断面鉄筋強度_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Comboスラブ断面鉄筋強度.SelectedIndexChanged, Comboスラブ断面Fc.SelectedIndexChanged
         If bif = False Then szy()
     End Sub
-    Private Sub Text水平スラブL2_TextChanged(ByVal ak As Object, ByVal al As System.EventArgs) Handles Text水平スラブL21.TextChanged, Text水平スラブL22.TextChanged
+    Private Sub Text水平スラブL2_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text水平スラブL21.TextChanged, Text水平スラブL22.TextChanged
         If bih = False Then
             ' These Z results are blanked before 風圧地震クリア() runs on the new span.
             Label水平スラブZ1.Text = ""
@@ -81,13 +81,13 @@ Partial Public Class betakiso
             風圧地震クリア()
         End If
     End Sub
-    Private Sub Text建物h0_TextChanged(ByVal ak As Object, ByVal al As System.EventArgs) Handles Text水平建物H.TextChanged, Text水平建物h0.TextChanged, Text水平建物h1.TextChanged, Text水平建物h4.TextChanged, Text水平建物h3.TextChanged
+    Private Sub Text建物h0_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text水平建物H.TextChanged, Text水平建物h0.TextChanged, Text水平建物h1.TextChanged, Text水平建物h4.TextChanged, Text水平建物h3.TextChanged
         If bih = False Then
             Label水平建物Σh.Text = ""
             風圧地震クリア()
         End If
     End Sub
-    Private Sub Buttonベタ基礎印刷全選択_Click(ByVal ak As System.Object, ByVal al As System.EventArgs) Handles Buttonベタ基礎印刷全選択.Click
+    Private Sub Buttonベタ基礎印刷全選択_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Buttonベタ基礎印刷全選択.Click
         ' The caption acts as the toggle state. If it matches neither ml.mzl() nor ml.mzm(),
         ' nothing changes. Disabled checkboxes keep their state.
         If Buttonベタ基礎印刷全選択.Text = ml.mzl() Then
@@ -118,60 +118,60 @@ Partial Public Class betakiso
             Checkベタ基礎頁印刷.Checked = False
         End If
     End Sub
-    Private Sub Text基礎梁主筋設計_TextChanged(ByVal ak As Object, ByVal al As System.EventArgs) Handles Text基礎梁主筋設計c.TextChanged, Text基礎梁主筋設計b.TextChanged, Text基礎梁主筋設計a.TextChanged
+    Private Sub Text基礎梁主筋設計_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text基礎梁主筋設計c.TextChanged, Text基礎梁主筋設計b.TextChanged, Text基礎梁主筋設計a.TextChanged
         ' Not gated by big, so this recalculates even while the other beam handlers are
         ' suppressed.
         tar()
     End Sub
     'スラブ短辺P1-4
-    Private Sub Buttonスラブ短辺P1_Click(ByVal ak As System.Object, ByVal al As System.EventArgs) Handles Buttonスラブ短辺P1.Click, Buttonスラブ短辺P2.Click, Buttonスラブ短辺P3.Click, Buttonスラブ短辺P4.Click
+    Private Sub Buttonスラブ短辺P1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Buttonスラブ短辺P1.Click, Buttonスラブ短辺P2.Click, Buttonスラブ短辺P3.Click, Buttonスラブ短辺P4.Click
         ' The sender's property named by ml.kff() picks the layout from 10 to 13, and both
         ' short-side fields get the same text. Any other value changes nothing.
-        If CallByName(ak, ml.kff(), CallType.Get) = 10 Then
+        If CallByName(sender, ml.kff(), CallType.Get) = 10 Then
             Textスラブ断面設計1.Text = ml.ndj() : Textスラブ断面設計2.Text = ml.ndj()
-        ElseIf CallByName(ak, ml.kff(), CallType.Get) = 11 Then
+        ElseIf CallByName(sender, ml.kff(), CallType.Get) = 11 Then
             Textスラブ断面設計1.Text = ml.myo() : Textスラブ断面設計2.Text = ml.myo()
-        ElseIf CallByName(ak, ml.kff(), CallType.Get) = 12 Then
+        ElseIf CallByName(sender, ml.kff(), CallType.Get) = 12 Then
             Textスラブ断面設計1.Text = ml.nfh() : Textスラブ断面設計2.Text = ml.nfh()
-        ElseIf CallByName(ak, ml.kff(), CallType.Get) = 13 Then
+        ElseIf CallByName(sender, ml.kff(), CallType.Get) = 13 Then
             Textスラブ断面設計1.Text = ml.ΣΠ() : Textスラブ断面設計2.Text = ml.ΣΠ()
         End If
     End Sub
     'スラブ長辺P1-4
-    Private Sub Buttonスラブ長辺P1_Click(ByVal ak As System.Object, ByVal al As System.EventArgs) Handles Buttonスラブ長辺P1.Click, Buttonスラブ長辺P2.Click, Buttonスラブ長辺P3.Click, Buttonスラブ長辺P4.Click
-        If CallByName(ak, ml.kff(), CallType.Get) = 10 Then
+    Private Sub Buttonスラブ長辺P1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Buttonスラブ長辺P1.Click, Buttonスラブ長辺P2.Click, Buttonスラブ長辺P3.Click, Buttonスラブ長辺P4.Click
+        If CallByName(sender, ml.kff(), CallType.Get) = 10 Then
             Textスラブ断面設計3.Text = ml.ndj() : Textスラブ断面設計4.Text = ml.ndj()
-        ElseIf CallByName(ak, ml.kff(), CallType.Get) = 11 Then
+        ElseIf CallByName(sender, ml.kff(), CallType.Get) = 11 Then
             Textスラブ断面設計3.Text = ml.myo() : Textスラブ断面設計4.Text = ml.myo()
-        ElseIf CallByName(ak, ml.kff(), CallType.Get) = 12 Then
+        ElseIf CallByName(sender, ml.kff(), CallType.Get) = 12 Then
             Textスラブ断面設計3.Text = ml.nfh() : Textスラブ断面設計4.Text = ml.nfh()
-        ElseIf CallByName(ak, ml.kff(), CallType.Get) = 13 Then
+        ElseIf CallByName(sender, ml.kff(), CallType.Get) = 13 Then
             Textスラブ断面設計3.Text = ml.ΣΠ() : Textスラブ断面設計4.Text = ml.ΣΠ()
         End If
     End Sub
     'STP支
-    Private Sub Button基礎梁STP1_Click(ByVal ak As System.Object, ByVal al As System.EventArgs) Handles Button基礎梁STP1.Click, Button基礎梁STP2.Click, Button基礎梁STP3.Click
+    Private Sub Button基礎梁STP1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button基礎梁STP1.Click, Button基礎梁STP2.Click, Button基礎梁STP3.Click
         ' Only 10 to 12 are handled here, so a fourth stirrup layout would need its own branch.
-        If CallByName(ak, ml.kff(), CallType.Get) = 10 Then
+        If CallByName(sender, ml.kff(), CallType.Get) = 10 Then
             Text基礎梁あばら筋設計.Text = ml.ndj()
-        ElseIf CallByName(ak, ml.kff(), CallType.Get) = 11 Then
+        ElseIf CallByName(sender, ml.kff(), CallType.Get) = 11 Then
             Text基礎梁あばら筋設計.Text = ml.myo()
-        ElseIf CallByName(ak, ml.kff(), CallType.Get) = 12 Then
+        ElseIf CallByName(sender, ml.kff(), CallType.Get) = 12 Then
             Text基礎梁あばら筋設計.Text = ml.nfh()
         End If
     End Sub
-    Private Sub Button基礎梁主筋_Click(ByVal ak As System.Object, ByVal al As System.EventArgs) Handles Button基礎梁主筋1.Click, Button基礎梁主筋2.Click, Button基礎梁主筋3.Click, Button基礎梁主筋4.Click
-        If CallByName(ak, ml.kff(), CallType.Get) = 10 Then
+    Private Sub Button基礎梁主筋_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button基礎梁主筋1.Click, Button基礎梁主筋2.Click, Button基礎梁主筋3.Click, Button基礎梁主筋4.Click
+        If CallByName(sender, ml.kff(), CallType.Get) = 10 Then
             Text基礎梁主筋設計a.Text = ml.Γ() : Text基礎梁主筋設計b.Text = ml.Γ() : Text基礎梁主筋設計c.Text = ml.Γ()
-        ElseIf CallByName(ak, ml.kff(), CallType.Get) = 11 Then
+        ElseIf CallByName(sender, ml.kff(), CallType.Get) = 11 Then
             Text基礎梁主筋設計a.Text = ml.Α() : Text基礎梁主筋設計b.Text = ml.Α() : Text基礎梁主筋設計c.Text = ml.Α()
-        ElseIf CallByName(ak, ml.kff(), CallType.Get) = 12 Then
+        ElseIf CallByName(sender, ml.kff(), CallType.Get) = 12 Then
             Text基礎梁主筋設計a.Text = ml.Λ() : Text基礎梁主筋設計b.Text = ml.Λ() : Text基礎梁主筋設計c.Text = ml.Λ()
-        ElseIf CallByName(ak, ml.kff(), CallType.Get) = 13 Then
+        ElseIf CallByName(sender, ml.kff(), CallType.Get) = 13 Then
             Text基礎梁主筋設計a.Text = ml.Ι() : Text基礎梁主筋設計b.Text = ml.Ι() : Text基礎梁主筋設計c.Text = ml.Ι()
         End If
     End Sub
-    Private Sub Button基礎梁階高複写_Click(ByVal ak As System.Object, ByVal al As System.EventArgs) Handles Button基礎梁階高複写.Click
+    Private Sub Button基礎梁階高複写_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button基礎梁階高複写.Click
         MessageBox.Show(ml.ΣΟ(), ml.ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
         If Radio水平階数2.Checked = True Then
             ' Converts floor height from mm to m, so 2900 becomes 2.9 before formatting. For a
@@ -184,7 +184,7 @@ Partial Public Class betakiso
         ' Cleared because the checked load no longer matches the copied heights.
         Label基礎梁検討荷重2.Text = ""
     End Sub
-    Private Sub Check耐風等級2_CheckedChanged(ByVal ak As System.Object, ByVal al As System.EventArgs) Handles Check耐風等級2.CheckedChanged
+    Private Sub Check耐風等級2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check耐風等級2.CheckedChanged
         Label水平採用Wh.Text = ""
         If Check耐風等級2.Checked = True Then
             Label水平採用Whw11.Visible = True : Label水平採用Whw21.Visible = True : Label404.Visible = True
@@ -198,7 +198,7 @@ Partial Public Class betakiso
             Label水平採用Whw11.Visible = False : Label水平採用Whw21.Visible = False : Label404.Visible = False
         End If
     End Sub
-    Private Sub Check耐震等級3_CheckedChanged(ByVal ak As System.Object, ByVal al As System.EventArgs) Handles Check耐震等級3.CheckedChanged
+    Private Sub Check耐震等級3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check耐震等級3.CheckedChanged
         ' The adopted Wh depends on the scaled values, so it is blanked whenever the grade
         ' toggles.
         Label水平採用Wh.Text = ""
@@ -225,7 +225,7 @@ Partial Public Class betakiso
             Label水平採用Whe11.Visible = False : Label水平採用Whe21.Visible = False : Label405.Visible = False
         End If
     End Sub
-    Private Sub Button耐風耐震時計算_Click(ByVal ak As System.Object, ByVal al As System.EventArgs) Handles Button耐風耐震時計算.Click
+    Private Sub Button耐風耐震時計算_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button耐風耐震時計算.Click
         Label水平採用Wh.Text = ""
         If Check耐風等級2.Checked = True Then
             ' Unlike the checkbox handler, this runs without a > 0 test, so an empty or

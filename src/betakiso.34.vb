@@ -10,7 +10,7 @@ Partial Public Class betakiso
     Private 基礎形状選択行 As Integer
 
 #Region "人通口フォーム"
-    Private Sub Radio人通口符号_CheckedChanged(ByVal ak As System.Object, ByVal al As System.EventArgs) Handles Radio人通口符号10.CheckedChanged, Radio人通口符号9.CheckedChanged, Radio人通口符号8.CheckedChanged, Radio人通口符号7.CheckedChanged, Radio人通口符号4.CheckedChanged, Radio人通口符号5.CheckedChanged, Radio人通口符号6.CheckedChanged, Radio人通口符号3.CheckedChanged, Radio人通口符号2.CheckedChanged, Radio人通口符号1.CheckedChanged
+    Private Sub Radio人通口符号_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio人通口符号10.CheckedChanged, Radio人通口符号9.CheckedChanged, Radio人通口符号8.CheckedChanged, Radio人通口符号7.CheckedChanged, Radio人通口符号4.CheckedChanged, Radio人通口符号5.CheckedChanged, Radio人通口符号6.CheckedChanged, Radio人通口符号3.CheckedChanged, Radio人通口符号2.CheckedChanged, Radio人通口符号1.CheckedChanged
 
         Radio人通口符号1.BackColor = Drawing.Color.FromKnownColor(Drawing.KnownColor.Control)
         Radio人通口符号2.BackColor = Drawing.Color.FromKnownColor(Drawing.KnownColor.Control)
@@ -160,7 +160,7 @@ Partial Public Class betakiso
         Me.小選択行 = False
     End Sub
 
-    Private Sub Button人通口保存_Click(ByVal ak As System.Object, ByVal al As System.EventArgs) Handles Button人通口保存.Click
+    Private Sub Button人通口保存_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button人通口保存.Click
 
         ' If either check label differs from ma.ml.lva, a warning appears and must be answered Yes
         ' before the normal save confirmation.
@@ -257,7 +257,7 @@ Partial Public Class betakiso
     ''' Clears the button caption, the stored row and the form fields. 選択行 and the checked button
     ''' stay as they are.
     ''' </summary>
-    Private Sub Button人通口削除_Click(ByVal ak As System.Object, ByVal al As System.EventArgs) Handles Button人通口削除.Click
+    Private Sub Button人通口削除_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button人通口削除.Click
 
         If MessageBox.Show(ma.ml.ΣΙ, ma.ml.kfm, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> Windows.Forms.DialogResult.Yes Then Exit Sub
 
@@ -341,7 +341,7 @@ Partial Public Class betakiso
     ''' <summary>
     ''' Results only go to the form; nothing is stored until save.
     ''' </summary>
-    Private Sub Button人通口基礎梁仕様計算_Click(ByVal ak As System.Object, ByVal al As System.EventArgs) Handles Button人通口基礎梁仕様計算.Click
+    Private Sub Button人通口基礎梁仕様計算_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button人通口基礎梁仕様計算.Click
 
         If Text人通口基礎符号.Text = "" Then
             MessageBox.Show(ma.ml.ΣΔ, ma.ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)

@@ -25,7 +25,7 @@ Partial Public Class betakiso
     ''' fields, labels and diagram lines back to a common default, then applies the checked
     ''' condition, so nothing from the previous condition is left behind.
     ''' </summary>
-    Private Sub __n19581e27de7ced00ff1ce50b(ByVal ak As Object, ByVal al As System.EventArgs) Handles Radioスラブ条件10.CheckedChanged, Radioスラブ条件9.CheckedChanged, Radioスラブ条件7.CheckedChanged, Radioスラブ条件6.CheckedChanged, Radioスラブ条件5.CheckedChanged, Radioスラブ条件4.CheckedChanged, Radioスラブ条件3.CheckedChanged, Radioスラブ条件2.CheckedChanged, Radioスラブ条件1.CheckedChanged, Radioスラブ条件8.CheckedChanged
+    Private Sub __n19581e27de7ced00ff1ce50b(ByVal sender As Object, ByVal e As System.EventArgs) Handles Radioスラブ条件10.CheckedChanged, Radioスラブ条件9.CheckedChanged, Radioスラブ条件7.CheckedChanged, Radioスラブ条件6.CheckedChanged, Radioスラブ条件5.CheckedChanged, Radioスラブ条件4.CheckedChanged, Radioスラブ条件3.CheckedChanged, Radioスラブ条件2.CheckedChanged, Radioスラブ条件1.CheckedChanged, Radioスラブ条件8.CheckedChanged
         ' Switching between buttons raises CheckedChanged on both the old and the new button. The
         ' first call does the work and sets the flag, and this call consumes it. A change that
         ' raises only one event leaves the flag set, so the next event is the one skipped.

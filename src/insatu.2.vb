@@ -1,7 +1,7 @@
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 
-    Private Sub bun(ByVal aa As System.Object, ByVal ab As System.EventArgs) Handles MyBase.Load
+    Private Sub bun(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim txt材料表内容(103) As String
         Dim txt伏図内容(103) As String
         Dim txt壁量充足率(102) As String

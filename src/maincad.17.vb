@@ -13,7 +13,7 @@ Partial Public Class maincad
     ''' that stays within its limits moves the markers with the drawing and redraws. Enter, the F
     ''' keys, other keys and rejected steps return without a redraw.
     ''' </summary>
-    Private Sub main_bord_KeyDown(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyEventArgs) Handles main_bord.KeyDown
+    Private Sub main_bord_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles main_bord.KeyDown
         Dim IdouKT As Boolean
         Dim dGPX, dGPY As Single
         Dim iW, iH As Integer
@@ -44,9 +44,9 @@ Partial Public Class maincad
         ' Home branches multiply them back by the new scale. CType
         ' rounds to the nearest integer, so a point can move by one unit per zoom.
         If ma.mh.WorkStyle = 35 AndAlso ma.mh.drawFlag = True AndAlso
-            (jb.KeyCode = Keys.Home OrElse
-             ((jb.KeyCode = Keys.PageDown OrElse jb.KeyCode = Keys.PageUp) AndAlso
-              If((jb.KeyCode = Keys.PageDown) = ma.mh.IdoKakuninCHK,
+            (e.KeyCode = Keys.Home OrElse
+             ((e.KeyCode = Keys.PageDown OrElse e.KeyCode = Keys.PageUp) AndAlso
+              If((e.KeyCode = Keys.PageDown) = ma.mh.IdoKakuninCHK,
                  Not (ma.mh.scaleFactor - 0.005F < 0.01),
                  Not (ma.mh.scaleFactor + 0.005F > 0.08)))) Then
             ma.mh.ptSakuzu(0).X = CType(ma.mh.ptSakuzu(0).X / ma.mh.scaleFactor, Integer)
@@ -65,7 +65,7 @@ Partial Public Class maincad
             End If
         End If
 
-        Select Case jb.KeyCode
+        Select Case e.KeyCode
             Case Keys.Up
                 ' Vertical panning is blocked while JikuHyoji is nonzero; horizontal panning is
                 ' not.

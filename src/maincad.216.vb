@@ -26,7 +26,7 @@ Partial Public Class maincad
     ''' Runs for all eight spec radios, on unchecking as well as checking. It highlights the checked
     ''' radio, records its number for the current WorkStyle, then refreshes or hides ListBox8.
     ''' </summary>
-    Private Sub __ncd8794ec80ef0a6bc51de1f8(ByVal ja As System.Object, ByVal jb As System.EventArgs) Handles Radio壁仕様1.CheckedChanged, Radio壁仕様2.CheckedChanged, Radio壁仕様3.CheckedChanged, Radio壁仕様4.CheckedChanged, Radio壁仕様5.CheckedChanged, Radio壁仕様6.CheckedChanged, Radio壁仕様7.CheckedChanged, _
+    Private Sub __ncd8794ec80ef0a6bc51de1f8(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio壁仕様1.CheckedChanged, Radio壁仕様2.CheckedChanged, Radio壁仕様3.CheckedChanged, Radio壁仕様4.CheckedChanged, Radio壁仕様5.CheckedChanged, Radio壁仕様6.CheckedChanged, Radio壁仕様7.CheckedChanged, _
              Radio壁仕様8.CheckedChanged
         ' Reset every radio first so that only the checked one ends up highlighted, whichever
         ' radio raised the event.

@@ -6,21 +6,21 @@ Partial Public Class maincad
     ''' Down and Enter follow that order and Up reverses it. Adding a field means updating the Up,
     ''' Down and Enter targets of both neighbours.
     ''' </summary>
-    Private Sub Text設計郵便_KeyDown(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyEventArgs) Handles Text設計郵便.KeyDown
+    Private Sub Text設計郵便_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Text設計郵便.KeyDown
         '上下キーで項目移動
-        Select Case jb.KeyCode
+        Select Case e.KeyCode
             Case Windows.Forms.Keys.Up '矢印キー（上）
                 Text設計電話.Focus()
-                jb.Handled = True
+                e.Handled = True
             ' Left and Right are consumed without moving focus, so the text box does not act on
             ' them and the cursor stays in this field.
             Case Windows.Forms.Keys.Left
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Right
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Down
                 Text設計住所１.Focus()
-                jb.Handled = True
+                e.Handled = True
         End Select
 
     End Sub
@@ -28,192 +28,192 @@ Partial Public Class maincad
     ''' Enter is caught in KeyPress, and the arrow keys in KeyDown, because arrow keys raise no
     ''' KeyPress event.
     ''' </summary>
-    Private Sub Text設計郵便_KeyPress(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyPressEventArgs) Handles Text設計郵便.KeyPress
+    Private Sub Text設計郵便_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text設計郵便.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (jb.KeyChar = Chr(13)) Then
+        If (e.KeyChar = Chr(13)) Then
             Text設計住所１.Focus()
             ' Marking the key handled keeps the carriage return out of the field after focus has
             ' moved.
-            jb.Handled = True
+            e.Handled = True
         End If
     End Sub
-    Private Sub Text設計住所１_KeyDown(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyEventArgs) Handles Text設計住所１.KeyDown
+    Private Sub Text設計住所１_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Text設計住所１.KeyDown
         '上下キーで項目移動
-        Select Case jb.KeyCode
+        Select Case e.KeyCode
             Case Windows.Forms.Keys.Up '矢印キー（上）
                 Text設計郵便.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Left
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Right
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Down
                 Text設計住所２.Focus()
-                jb.Handled = True
+                e.Handled = True
         End Select
     End Sub
-    Private Sub Text設計住所１_KeyPress(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyPressEventArgs) Handles Text設計住所１.KeyPress
+    Private Sub Text設計住所１_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text設計住所１.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (jb.KeyChar = Chr(13)) Then
+        If (e.KeyChar = Chr(13)) Then
             Text設計住所２.Focus()
-            jb.Handled = True
+            e.Handled = True
         End If
     End Sub
-    Private Sub Text設計住所２_KeyDown(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyEventArgs) Handles Text設計住所２.KeyDown
+    Private Sub Text設計住所２_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Text設計住所２.KeyDown
         '上下キーで項目移動
-        Select Case jb.KeyCode
+        Select Case e.KeyCode
             Case Windows.Forms.Keys.Up '矢印キー（上）
                 Text設計住所１.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Left
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Right
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Down
                 Text設計事登録.Focus()
-                jb.Handled = True
+                e.Handled = True
         End Select
     End Sub
-    Private Sub Text設計住所２_KeyPress(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyPressEventArgs) Handles Text設計住所２.KeyPress
+    Private Sub Text設計住所２_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text設計住所２.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (jb.KeyChar = Chr(13)) Then
+        If (e.KeyChar = Chr(13)) Then
             Text設計事登録.Focus()
-            jb.Handled = True
+            e.Handled = True
         End If
     End Sub
-    Private Sub Text設計事登録_KeyDown(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyEventArgs) Handles Text設計事登録.KeyDown
+    Private Sub Text設計事登録_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Text設計事登録.KeyDown
         '上下キーで項目移動
-        Select Case jb.KeyCode
+        Select Case e.KeyCode
             Case Windows.Forms.Keys.Up '矢印キー（上）
                 Text設計住所２.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Left
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Right
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Down
                 Text設計事名１.Focus()
-                jb.Handled = True
+                e.Handled = True
         End Select
     End Sub
-    Private Sub Text設計事登録_KeyPress(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyPressEventArgs) Handles Text設計事登録.KeyPress
+    Private Sub Text設計事登録_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text設計事登録.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (jb.KeyChar = Chr(13)) Then
+        If (e.KeyChar = Chr(13)) Then
             Text設計事名１.Focus()
-            jb.Handled = True
+            e.Handled = True
         End If
     End Sub
-    Private Sub Text設計事名１_KeyDown(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyEventArgs) Handles Text設計事名１.KeyDown
+    Private Sub Text設計事名１_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Text設計事名１.KeyDown
         '上下キーで項目移動
-        Select Case jb.KeyCode
+        Select Case e.KeyCode
             Case Windows.Forms.Keys.Up '矢印キー（上）
                 Text設計事登録.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Left
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Right
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Down
                 Text設計事名２.Focus()
-                jb.Handled = True
+                e.Handled = True
         End Select
     End Sub
-    Private Sub Text設計事名１_KeyPress(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyPressEventArgs) Handles Text設計事名１.KeyPress
+    Private Sub Text設計事名１_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text設計事名１.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (jb.KeyChar = Chr(13)) Then
+        If (e.KeyChar = Chr(13)) Then
             Text設計事名２.Focus()
-            jb.Handled = True
+            e.Handled = True
         End If
     End Sub
-    Private Sub Text設計事名２_KeyDown(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyEventArgs) Handles Text設計事名２.KeyDown
+    Private Sub Text設計事名２_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Text設計事名２.KeyDown
         '上下キーで項目移動
-        Select Case jb.KeyCode
+        Select Case e.KeyCode
             Case Windows.Forms.Keys.Up '矢印キー（上）
                 Text設計事名１.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Left
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Right
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Down
                 Text設計資格.Focus()
-                jb.Handled = True
+                e.Handled = True
         End Select
     End Sub
-    Private Sub Text設計事名２_KeyPress(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyPressEventArgs) Handles Text設計事名２.KeyPress
+    Private Sub Text設計事名２_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text設計事名２.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (jb.KeyChar = Chr(13)) Then
+        If (e.KeyChar = Chr(13)) Then
             Text設計資格.Focus()
-            jb.Handled = True
+            e.Handled = True
         End If
     End Sub
-    Private Sub Text設計資格_KeyDown(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyEventArgs) Handles Text設計資格.KeyDown
+    Private Sub Text設計資格_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Text設計資格.KeyDown
         '上下キーで項目移動
-        Select Case jb.KeyCode
+        Select Case e.KeyCode
             Case Windows.Forms.Keys.Up '矢印キー（上）
                 Text設計事名２.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Left
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Right
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Down
                 Text設計氏名.Focus()
-                jb.Handled = True
+                e.Handled = True
         End Select
     End Sub
-    Private Sub Text設計資格_KeyPress(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyPressEventArgs) Handles Text設計資格.KeyPress
+    Private Sub Text設計資格_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text設計資格.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (jb.KeyChar = Chr(13)) Then
+        If (e.KeyChar = Chr(13)) Then
             Text設計氏名.Focus()
-            jb.Handled = True
+            e.Handled = True
         End If
     End Sub
-    Private Sub Text設計氏名_KeyDown(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyEventArgs) Handles Text設計氏名.KeyDown
+    Private Sub Text設計氏名_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Text設計氏名.KeyDown
         '上下キーで項目移動
-        Select Case jb.KeyCode
+        Select Case e.KeyCode
             Case Windows.Forms.Keys.Up '矢印キー（上）
                 Text設計資格.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Left
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Right
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Down
                 Text設計電話.Focus()
-                jb.Handled = True
+                e.Handled = True
         End Select
     End Sub
-    Private Sub Text設計氏名_KeyPress(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyPressEventArgs) Handles Text設計氏名.KeyPress
+    Private Sub Text設計氏名_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text設計氏名.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (jb.KeyChar = Chr(13)) Then
+        If (e.KeyChar = Chr(13)) Then
             Text設計電話.Focus()
-            jb.Handled = True
+            e.Handled = True
         End If
     End Sub
-    Private Sub Text設計電話_KeyDown(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyEventArgs) Handles Text設計電話.KeyDown
+    Private Sub Text設計電話_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Text設計電話.KeyDown
         '上下キーで項目移動
-        Select Case jb.KeyCode
+        Select Case e.KeyCode
             Case Windows.Forms.Keys.Up '矢印キー（上）
                 Text設計氏名.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Left
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Right
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Down
                 ' Down from the last designer field wraps to the first one.
                 Text設計郵便.Focus()
-                jb.Handled = True
+                e.Handled = True
         End Select
     End Sub
-    Private Sub Text設計電話_KeyPress(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyPressEventArgs) Handles Text設計電話.KeyPress
+    Private Sub Text設計電話_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text設計電話.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (jb.KeyChar = Chr(13)) Then
+        If (e.KeyChar = Chr(13)) Then
             ' Enter from the last designer field wraps back to 郵便, so Enter never leaves the
             ' designer group.
             Text設計郵便.Focus()
-            jb.Handled = True
+            e.Handled = True
         End If
     End Sub
     ''' <summary>
@@ -304,179 +304,179 @@ Partial Public Class maincad
     ''' Left and Right both jump to the other field in the same row. Up and Down wrap within a
     ''' column, from row 1 to row 5 and back.
     ''' </summary>
-    Private Sub Text床倍率仕様1_KeyDown(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyEventArgs) Handles Text床倍率仕様1.KeyDown
+    Private Sub Text床倍率仕様1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Text床倍率仕様1.KeyDown
         '上下キーで項目移動
-        Select Case jb.KeyCode
+        Select Case e.KeyCode
             Case Windows.Forms.Keys.Up '矢印キー（上）
                 ' Up from row 1 wraps to row 5, matching the Down wrap in Text床倍率仕様5.
                 Text床倍率仕様5.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Left '矢印キー（左）
                 Text床倍率1.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Right '矢印キー（右）
                 Text床倍率1.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Down
                 Text床倍率仕様2.Focus()
-                jb.Handled = True
+                e.Handled = True
         End Select
     End Sub
-    Private Sub Text床倍率1_KeyDown(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyEventArgs) Handles Text床倍率1.KeyDown
+    Private Sub Text床倍率1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Text床倍率1.KeyDown
         '上下キーで項目移動
-        Select Case jb.KeyCode
+        Select Case e.KeyCode
             Case Windows.Forms.Keys.Up '矢印キー（上）
                 Text床倍率5.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Left
                 ' Left and Right both go to the 仕様 field of the same row because the grid has only
                 ' two columns.
                 Text床倍率仕様1.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Right
                 Text床倍率仕様1.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Down
                 Text床倍率2.Focus()
-                jb.Handled = True
+                e.Handled = True
         End Select
     End Sub
-    Private Sub Text床倍率仕様2_KeyDown(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyEventArgs) Handles Text床倍率仕様2.KeyDown
+    Private Sub Text床倍率仕様2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Text床倍率仕様2.KeyDown
         '上下キーで項目移動
-        Select Case jb.KeyCode
+        Select Case e.KeyCode
             Case Windows.Forms.Keys.Up '矢印キー（上）
                 Text床倍率仕様1.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Left
                 Text床倍率2.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Right
                 Text床倍率2.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Down
                 Text床倍率仕様3.Focus()
-                jb.Handled = True
+                e.Handled = True
         End Select
     End Sub
-    Private Sub Text床倍率2_KeyDown(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyEventArgs) Handles Text床倍率2.KeyDown
+    Private Sub Text床倍率2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Text床倍率2.KeyDown
         '上下キーで項目移動
-        Select Case jb.KeyCode
+        Select Case e.KeyCode
             Case Windows.Forms.Keys.Up '矢印キー（上）
                 Text床倍率1.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Left
                 Text床倍率仕様2.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Right
                 Text床倍率仕様2.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Down
                 Text床倍率3.Focus()
-                jb.Handled = True
+                e.Handled = True
         End Select
     End Sub
-    Private Sub Text床倍率仕様3_KeyDown(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyEventArgs) Handles Text床倍率仕様3.KeyDown
+    Private Sub Text床倍率仕様3_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Text床倍率仕様3.KeyDown
         '上下キーで項目移動
-        Select Case jb.KeyCode
+        Select Case e.KeyCode
             Case Windows.Forms.Keys.Up '矢印キー（上）
                 Text床倍率仕様2.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Left
                 Text床倍率3.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Right
                 Text床倍率3.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Down
                 Text床倍率仕様4.Focus()
-                jb.Handled = True
+                e.Handled = True
         End Select
     End Sub
-    Private Sub Text床倍率3_KeyDown(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyEventArgs) Handles Text床倍率3.KeyDown
+    Private Sub Text床倍率3_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Text床倍率3.KeyDown
         '上下キーで項目移動
-        Select Case jb.KeyCode
+        Select Case e.KeyCode
             Case Windows.Forms.Keys.Up '矢印キー（上）
                 Text床倍率2.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Left
                 Text床倍率仕様3.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Right
                 Text床倍率仕様3.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Down
                 Text床倍率4.Focus()
-                jb.Handled = True
+                e.Handled = True
         End Select
     End Sub
-    Private Sub Text床倍率仕様4_KeyDown(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyEventArgs) Handles Text床倍率仕様4.KeyDown
+    Private Sub Text床倍率仕様4_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Text床倍率仕様4.KeyDown
         '上下キーで項目移動
-        Select Case jb.KeyCode
+        Select Case e.KeyCode
             Case Windows.Forms.Keys.Up '矢印キー（上）
                 Text床倍率仕様3.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Left
                 Text床倍率4.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Right
                 Text床倍率4.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Down
                 Text床倍率仕様5.Focus()
-                jb.Handled = True
+                e.Handled = True
         End Select
     End Sub
-    Private Sub Text床倍率4_KeyDown(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyEventArgs) Handles Text床倍率4.KeyDown
+    Private Sub Text床倍率4_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Text床倍率4.KeyDown
         '上下キーで項目移動
-        Select Case jb.KeyCode
+        Select Case e.KeyCode
             Case Windows.Forms.Keys.Up '矢印キー（上）
                 Text床倍率3.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Left
                 Text床倍率仕様4.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Right
                 Text床倍率仕様4.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Down
                 Text床倍率5.Focus()
-                jb.Handled = True
+                e.Handled = True
         End Select
     End Sub
-    Private Sub Text床倍率仕様5_KeyDown(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyEventArgs) Handles Text床倍率仕様5.KeyDown
+    Private Sub Text床倍率仕様5_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Text床倍率仕様5.KeyDown
         '上下キーで項目移動
-        Select Case jb.KeyCode
+        Select Case e.KeyCode
             Case Windows.Forms.Keys.Up '矢印キー（上）
                 Text床倍率仕様4.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Left
                 Text床倍率5.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Right
                 Text床倍率5.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Down
                 ' Down from row 5 wraps to row 1 of the 仕様 column.
                 Text床倍率仕様1.Focus()
-                jb.Handled = True
+                e.Handled = True
         End Select
     End Sub
-    Private Sub Text床倍率5_KeyDown(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyEventArgs) Handles Text床倍率5.KeyDown
+    Private Sub Text床倍率5_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Text床倍率5.KeyDown
         '上下キーで項目移動
-        Select Case jb.KeyCode
+        Select Case e.KeyCode
             Case Windows.Forms.Keys.Up '矢印キー（上）
                 Text床倍率4.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Left
                 Text床倍率仕様5.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Right
                 Text床倍率仕様5.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Down
                 ' Down from row 5 wraps back to row 1 of the rating column.
                 Text床倍率1.Focus()
-                jb.Handled = True
+                e.Handled = True
         End Select
     End Sub
 
@@ -485,11 +485,11 @@ Partial Public Class maincad
     ''' Enter walks the floor grid row by row: 仕様n, then 倍率n, then 仕様n+1. The 仕様 fields take free
     ''' text, so they only handle Enter and apply no character filter.
     ''' </summary>
-    Private Sub Text床倍率仕様1_KeyPress(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyPressEventArgs) Handles Text床倍率仕様1.KeyPress
+    Private Sub Text床倍率仕様1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text床倍率仕様1.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (jb.KeyChar = Chr(13)) Then
+        If (e.KeyChar = Chr(13)) Then
             Text床倍率1.Focus()
-            jb.Handled = True
+            e.Handled = True
         End If
     End Sub
 
@@ -498,87 +498,87 @@ Partial Public Class maincad
     ''' The rating fields in the right column are the numeric ones. Enter is tested before the
     ''' filter, so it always moves focus whatever the kf functions return.
     ''' </summary>
-    Private Sub Text床倍率1_KeyPress(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyPressEventArgs) Handles Text床倍率1.KeyPress
+    Private Sub Text床倍率1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text床倍率1.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (jb.KeyChar = Chr(13)) Then
+        If (e.KeyChar = Chr(13)) Then
             Text床倍率仕様2.Focus()
-            jb.Handled = True
-        ElseIf (jb.KeyChar < ma.ml.kfb()) Or (jb.KeyChar > ma.ml.kfc()) Then
-            If (jb.KeyChar <> ma.ml.kfd()) And (jb.KeyChar <> ma.ml.kfe()) Then
-                jb.Handled = True
+            e.Handled = True
+        ElseIf (e.KeyChar < ma.ml.kfb()) Or (e.KeyChar > ma.ml.kfc()) Then
+            If (e.KeyChar <> ma.ml.kfd()) And (e.KeyChar <> ma.ml.kfe()) Then
+                e.Handled = True
             End If
         End If
     End Sub
-    Private Sub Text床倍率仕様2_KeyPress(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyPressEventArgs) Handles Text床倍率仕様2.KeyPress
+    Private Sub Text床倍率仕様2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text床倍率仕様2.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (jb.KeyChar = Chr(13)) Then
+        If (e.KeyChar = Chr(13)) Then
             Text床倍率2.Focus()
-            jb.Handled = True
+            e.Handled = True
         End If
     End Sub
-    Private Sub Text床倍率2_KeyPress(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyPressEventArgs) Handles Text床倍率2.KeyPress
+    Private Sub Text床倍率2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text床倍率2.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (jb.KeyChar = Chr(13)) Then
+        If (e.KeyChar = Chr(13)) Then
             Text床倍率仕様3.Focus()
-            jb.Handled = True
-        ElseIf (jb.KeyChar < ma.ml.kfb()) Or (jb.KeyChar > ma.ml.kfc()) Then
-            If (jb.KeyChar <> ma.ml.kfd()) And (jb.KeyChar <> ma.ml.kfe()) Then
-                jb.Handled = True
+            e.Handled = True
+        ElseIf (e.KeyChar < ma.ml.kfb()) Or (e.KeyChar > ma.ml.kfc()) Then
+            If (e.KeyChar <> ma.ml.kfd()) And (e.KeyChar <> ma.ml.kfe()) Then
+                e.Handled = True
             End If
         End If
     End Sub
-    Private Sub Text床倍率仕様3_KeyPress(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyPressEventArgs) Handles Text床倍率仕様3.KeyPress
+    Private Sub Text床倍率仕様3_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text床倍率仕様3.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (jb.KeyChar = Chr(13)) Then
+        If (e.KeyChar = Chr(13)) Then
             Text床倍率3.Focus()
-            jb.Handled = True
+            e.Handled = True
         End If
     End Sub
-    Private Sub Text床倍率3_KeyPress(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyPressEventArgs) Handles Text床倍率3.KeyPress
+    Private Sub Text床倍率3_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text床倍率3.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (jb.KeyChar = Chr(13)) Then
+        If (e.KeyChar = Chr(13)) Then
             Text床倍率仕様4.Focus()
-            jb.Handled = True
-        ElseIf (jb.KeyChar < ma.ml.kfb()) Or (jb.KeyChar > ma.ml.kfc()) Then
-            If (jb.KeyChar <> ma.ml.kfd()) And (jb.KeyChar <> ma.ml.kfe()) Then
-                jb.Handled = True
+            e.Handled = True
+        ElseIf (e.KeyChar < ma.ml.kfb()) Or (e.KeyChar > ma.ml.kfc()) Then
+            If (e.KeyChar <> ma.ml.kfd()) And (e.KeyChar <> ma.ml.kfe()) Then
+                e.Handled = True
             End If
         End If
     End Sub
-    Private Sub Text床倍率仕様4_KeyPress(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyPressEventArgs) Handles Text床倍率仕様4.KeyPress
+    Private Sub Text床倍率仕様4_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text床倍率仕様4.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (jb.KeyChar = Chr(13)) Then
+        If (e.KeyChar = Chr(13)) Then
             Text床倍率4.Focus()
-            jb.Handled = True
+            e.Handled = True
         End If
     End Sub
-    Private Sub Text床倍率4_KeyPress(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyPressEventArgs) Handles Text床倍率4.KeyPress
+    Private Sub Text床倍率4_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text床倍率4.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (jb.KeyChar = Chr(13)) Then
+        If (e.KeyChar = Chr(13)) Then
             Text床倍率仕様5.Focus()
-            jb.Handled = True
-        ElseIf (jb.KeyChar < ma.ml.kfb()) Or (jb.KeyChar > ma.ml.kfc()) Then
-            If (jb.KeyChar <> ma.ml.kfd()) And (jb.KeyChar <> ma.ml.kfe()) Then
-                jb.Handled = True
+            e.Handled = True
+        ElseIf (e.KeyChar < ma.ml.kfb()) Or (e.KeyChar > ma.ml.kfc()) Then
+            If (e.KeyChar <> ma.ml.kfd()) And (e.KeyChar <> ma.ml.kfe()) Then
+                e.Handled = True
             End If
         End If
     End Sub
-    Private Sub Text床倍率仕様5_KeyPress(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyPressEventArgs) Handles Text床倍率仕様5.KeyPress
+    Private Sub Text床倍率仕様5_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text床倍率仕様5.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (jb.KeyChar = Chr(13)) Then
+        If (e.KeyChar = Chr(13)) Then
             Text床倍率5.Focus()
-            jb.Handled = True
+            e.Handled = True
         End If
     End Sub
-    Private Sub Text床倍率5_KeyPress(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyPressEventArgs) Handles Text床倍率5.KeyPress
+    Private Sub Text床倍率5_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text床倍率5.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (jb.KeyChar = Chr(13)) Then
+        If (e.KeyChar = Chr(13)) Then
             ' Enter on the last rating wraps to the first 仕様 field, closing the row-by-row cycle.
             Text床倍率仕様1.Focus()
-            jb.Handled = True
-        ElseIf (jb.KeyChar < ma.ml.kfb()) Or (jb.KeyChar > ma.ml.kfc()) Then
-            If (jb.KeyChar <> ma.ml.kfd()) And (jb.KeyChar <> ma.ml.kfe()) Then
-                jb.Handled = True
+            e.Handled = True
+        ElseIf (e.KeyChar < ma.ml.kfb()) Or (e.KeyChar > ma.ml.kfc()) Then
+            If (e.KeyChar <> ma.ml.kfd()) And (e.KeyChar <> ma.ml.kfe()) Then
+                e.Handled = True
             End If
         End If
     End Sub
@@ -589,174 +589,174 @@ Partial Public Class maincad
     ''' names its four neighbours directly, so moving or adding a field means editing every
     ''' neighbour that points to it.
     ''' </summary>
-    Private Sub Text階高平家_KeyDown(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyEventArgs) Handles Text階高平家.KeyDown
+    Private Sub Text階高平家_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Text階高平家.KeyDown
         '左右上下キーで項目移動
-        Select Case jb.KeyCode
+        Select Case e.KeyCode
             Case Windows.Forms.Keys.Up '矢印キー（上）
                 ' Up from the top row wraps to the bottom row of the same column.
                 Text階高２階.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Left
                 Text天井平家.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Right
                 ' Right goes 階高 to 横架 to 天井 and wraps back to 階高. Left follows the reverse order,
                 ' which is why Left from here lands on 天井平家.
                 Text横架平家.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Down
                 Text階高１階.Focus()
-                jb.Handled = True
+                e.Handled = True
         End Select
     End Sub
 
 
-    Private Sub Text階高１階_KeyDown(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyEventArgs) Handles Text階高１階.KeyDown
+    Private Sub Text階高１階_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Text階高１階.KeyDown
         '左右上下キーで項目移動
-        Select Case jb.KeyCode
+        Select Case e.KeyCode
             Case Windows.Forms.Keys.Up '矢印キー（上）
                 Text階高平家.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Left
                 Text天井１階.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Right
                 Text横架１階.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Down
                 Text階高２階.Focus()
-                jb.Handled = True
+                e.Handled = True
         End Select
     End Sub
 
-    Private Sub Text階高２階_KeyDown(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyEventArgs) Handles Text階高２階.KeyDown
+    Private Sub Text階高２階_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Text階高２階.KeyDown
         '左右上下キーで項目移動
-        Select Case jb.KeyCode
+        Select Case e.KeyCode
             Case Windows.Forms.Keys.Up '矢印キー（上）
                 Text階高１階.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Left
                 Text天井２階.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Right
                 Text横架２階.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Down
                 ' Down from the bottom row wraps to the top row of the 階高 column.
                 Text階高平家.Focus()
-                jb.Handled = True
+                e.Handled = True
         End Select
     End Sub
 
-    Private Sub Text横架平家_KeyDown(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyEventArgs) Handles Text横架平家.KeyDown
+    Private Sub Text横架平家_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Text横架平家.KeyDown
         '左右上下キーで項目移動
-        Select Case jb.KeyCode
+        Select Case e.KeyCode
             Case Windows.Forms.Keys.Up '矢印キー（上）
                 Text横架２階.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Left
                 ' Left from 横架 goes to 階高 and Right goes to 天井, so 横架 is the middle column of
                 ' every row.
                 Text階高平家.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Right
                 Text天井平家.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Down
                 Text横架１階.Focus()
-                jb.Handled = True
+                e.Handled = True
         End Select
     End Sub
 
-    Private Sub Text横架１階_KeyDown(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyEventArgs) Handles Text横架１階.KeyDown
+    Private Sub Text横架１階_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Text横架１階.KeyDown
         '左右上下キーで項目移動
-        Select Case jb.KeyCode
+        Select Case e.KeyCode
             Case Windows.Forms.Keys.Up '矢印キー（上）
                 Text横架平家.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Left
                 Text階高１階.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Right
                 Text天井１階.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Down
                 Text横架２階.Focus()
-                jb.Handled = True
+                e.Handled = True
         End Select
     End Sub
 
-    Private Sub Text横架２階_KeyDown(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyEventArgs) Handles Text横架２階.KeyDown
+    Private Sub Text横架２階_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Text横架２階.KeyDown
         '左右上下キーで項目移動
-        Select Case jb.KeyCode
+        Select Case e.KeyCode
             Case Windows.Forms.Keys.Up '矢印キー（上）
                 Text横架１階.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Left
                 Text階高２階.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Right
                 Text天井２階.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Down
                 Text横架平家.Focus()
-                jb.Handled = True
+                e.Handled = True
         End Select
     End Sub
 
-    Private Sub Text天井平家_KeyDown(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyEventArgs) Handles Text天井平家.KeyDown
+    Private Sub Text天井平家_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Text天井平家.KeyDown
         '左右上下キーで項目移動
-        Select Case jb.KeyCode
+        Select Case e.KeyCode
             Case Windows.Forms.Keys.Up '矢印キー（上）
                 Text天井２階.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Left
                 ' Left from 天井 goes back to 横架, the middle column.
                 Text横架平家.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Right
                 ' Right from 天井 wraps to 階高 in the same row.
                 Text階高平家.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Down
                 Text天井１階.Focus()
-                jb.Handled = True
+                e.Handled = True
         End Select
     End Sub
 
-    Private Sub Text天井１階_KeyDown(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyEventArgs) Handles Text天井１階.KeyDown
+    Private Sub Text天井１階_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Text天井１階.KeyDown
         '左右上下キーで項目移動
-        Select Case jb.KeyCode
+        Select Case e.KeyCode
             Case Windows.Forms.Keys.Up '矢印キー（上）
                 Text天井平家.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Left
                 Text横架１階.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Right
                 Text階高１階.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Down
                 Text天井２階.Focus()
-                jb.Handled = True
+                e.Handled = True
         End Select
     End Sub
 
-    Private Sub Text天井２階_KeyDown(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyEventArgs) Handles Text天井２階.KeyDown
+    Private Sub Text天井２階_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Text天井２階.KeyDown
         '左右上下キーで項目移動
-        Select Case jb.KeyCode
+        Select Case e.KeyCode
             Case Windows.Forms.Keys.Up '矢印キー（上）
                 Text天井１階.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Left
                 Text横架２階.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Right
                 Text階高２階.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Down
                 Text天井平家.Focus()
-                jb.Handled = True
+                e.Handled = True
         End Select
     End Sub
 
@@ -764,75 +764,75 @@ Partial Public Class maincad
     ''' Enter walks the height grid column by column: 階高平家, 階高１階, 階高２階, then 横架平家 and down that
     ''' column, then 天井平家. The arrow keys, by contrast, stay within a row or a column.
     ''' </summary>
-    Private Sub Text階高平家_KeyPress(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyPressEventArgs) Handles Text階高平家.KeyPress
+    Private Sub Text階高平家_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text階高平家.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (jb.KeyChar = Chr(13)) Then
+        If (e.KeyChar = Chr(13)) Then
             Text階高１階.Focus()
-            jb.Handled = True
-        ElseIf (jb.KeyChar < ma.ml.kfb()) Or (jb.KeyChar > ma.ml.kfc()) Then
+            e.Handled = True
+        ElseIf (e.KeyChar < ma.ml.kfb()) Or (e.KeyChar > ma.ml.kfc()) Then
             ' Height fields accept kfd() as the only extra character outside the range. The floor
             ' rating fields also accept kfe(), so changing the allowed set means editing both
             ' groups.
-            If (jb.KeyChar <> ma.ml.kfd()) Then
-                jb.Handled = True
+            If (e.KeyChar <> ma.ml.kfd()) Then
+                e.Handled = True
             End If
         End If
     End Sub
-    Private Sub Text階高１階_KeyPress(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyPressEventArgs) Handles Text階高１階.KeyPress
+    Private Sub Text階高１階_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text階高１階.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (jb.KeyChar = Chr(13)) Then
+        If (e.KeyChar = Chr(13)) Then
             Text階高２階.Focus()
-            jb.Handled = True
-        ElseIf (jb.KeyChar < ma.ml.kfb()) Or (jb.KeyChar > ma.ml.kfc()) Then
-            If (jb.KeyChar <> ma.ml.kfd()) Then
-                jb.Handled = True
+            e.Handled = True
+        ElseIf (e.KeyChar < ma.ml.kfb()) Or (e.KeyChar > ma.ml.kfc()) Then
+            If (e.KeyChar <> ma.ml.kfd()) Then
+                e.Handled = True
             End If
         End If
     End Sub
-    Private Sub Text階高２階_KeyPress(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyPressEventArgs) Handles Text階高２階.KeyPress
+    Private Sub Text階高２階_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text階高２階.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (jb.KeyChar = Chr(13)) Then
+        If (e.KeyChar = Chr(13)) Then
             ' The last row of the 階高 column hands Enter over to the top of the next column, not
             ' back to 階高平家.
             Text横架平家.Focus()
-            jb.Handled = True
-        ElseIf (jb.KeyChar < ma.ml.kfb()) Or (jb.KeyChar > ma.ml.kfc()) Then
-            If (jb.KeyChar <> ma.ml.kfd()) Then
-                jb.Handled = True
+            e.Handled = True
+        ElseIf (e.KeyChar < ma.ml.kfb()) Or (e.KeyChar > ma.ml.kfc()) Then
+            If (e.KeyChar <> ma.ml.kfd()) Then
+                e.Handled = True
             End If
         End If
     End Sub
-    Private Sub Text横架平家_KeyPress(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyPressEventArgs) Handles Text横架平家.KeyPress
+    Private Sub Text横架平家_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text横架平家.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (jb.KeyChar = Chr(13)) Then
+        If (e.KeyChar = Chr(13)) Then
             Text横架１階.Focus()
-            jb.Handled = True
-        ElseIf (jb.KeyChar < ma.ml.kfb()) Or (jb.KeyChar > ma.ml.kfc()) Then
-            If (jb.KeyChar <> ma.ml.kfd()) Then
-                jb.Handled = True
+            e.Handled = True
+        ElseIf (e.KeyChar < ma.ml.kfb()) Or (e.KeyChar > ma.ml.kfc()) Then
+            If (e.KeyChar <> ma.ml.kfd()) Then
+                e.Handled = True
             End If
         End If
     End Sub
-    Private Sub Text横架１階_KeyPress(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyPressEventArgs) Handles Text横架１階.KeyPress
+    Private Sub Text横架１階_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text横架１階.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (jb.KeyChar = Chr(13)) Then
+        If (e.KeyChar = Chr(13)) Then
             Text横架２階.Focus()
-            jb.Handled = True
-        ElseIf (jb.KeyChar < ma.ml.kfb()) Or (jb.KeyChar > ma.ml.kfc()) Then
-            If (jb.KeyChar <> ma.ml.kfd()) Then
-                jb.Handled = True
+            e.Handled = True
+        ElseIf (e.KeyChar < ma.ml.kfb()) Or (e.KeyChar > ma.ml.kfc()) Then
+            If (e.KeyChar <> ma.ml.kfd()) Then
+                e.Handled = True
             End If
         End If
     End Sub
-    Private Sub Text横架２階_KeyPress(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyPressEventArgs) Handles Text横架２階.KeyPress
+    Private Sub Text横架２階_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text横架２階.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (jb.KeyChar = Chr(13)) Then
+        If (e.KeyChar = Chr(13)) Then
             ' The end of the 横架 column moves on to the top of the 天井 column.
             Text天井平家.Focus()
-            jb.Handled = True
-        ElseIf (jb.KeyChar < ma.ml.kfb()) Or (jb.KeyChar > ma.ml.kfc()) Then
-            If (jb.KeyChar <> ma.ml.kfd()) Then
-                jb.Handled = True
+            e.Handled = True
+        ElseIf (e.KeyChar < ma.ml.kfb()) Or (e.KeyChar > ma.ml.kfc()) Then
+            If (e.KeyChar <> ma.ml.kfd()) Then
+                e.Handled = True
             End If
         End If
     End Sub

@@ -10,7 +10,7 @@ Partial Public Class maincad
     ''' Either input of this column pair makes all of its derived results stale, so every result
     ''' label is cleared until the next calculation.
     ''' </summary>
-    Private Sub Text柱負担３径２階外任11_TextChanged(ByVal ja As System.Object, ByVal jb As System.EventArgs) Handles Text柱負担３径２階外任11.TextChanged, Text柱負担３径２階外任12.TextChanged
+    Private Sub Text柱負担３径２階外任11_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text柱負担３径２階外任11.TextChanged, Text柱負担３径２階外任12.TextChanged
         Label柱負担３径２階外任11.Text = ""
         Label柱負担３径２階外任12.Text = ""
         Label柱負担３径２階外任13.Text = ""
@@ -24,7 +24,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Same clearing for the second column of this group.
     ''' </summary>
-    Private Sub Text柱負担３径２階外任21_TextChanged(ByVal ja As System.Object, ByVal jb As System.EventArgs) Handles Text柱負担３径２階外任21.TextChanged, Text柱負担３径２階外任22.TextChanged
+    Private Sub Text柱負担３径２階外任21_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text柱負担３径２階外任21.TextChanged, Text柱負担３径２階外任22.TextChanged
         Label柱負担３径２階外任21.Text = ""
         Label柱負担３径２階外任22.Text = ""
         Label柱負担３径２階外任23.Text = ""
@@ -38,7 +38,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Same clearing for this group's first column.
     ''' </summary>
-    Private Sub Text柱負担３径２階内任11_TextChanged(ByVal ja As System.Object, ByVal jb As System.EventArgs) Handles Text柱負担３径２階内任11.TextChanged, Text柱負担３径２階内任12.TextChanged
+    Private Sub Text柱負担３径２階内任11_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text柱負担３径２階内任11.TextChanged, Text柱負担３径２階内任12.TextChanged
         Label柱負担３径２階内任11.Text = ""
         Label柱負担３径２階内任12.Text = ""
         Label柱負担３径２階内任13.Text = ""
@@ -52,7 +52,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Same clearing for this group's second column.
     ''' </summary>
-    Private Sub Text柱負担３径２階内任21_TextChanged(ByVal ja As System.Object, ByVal jb As System.EventArgs) Handles Text柱負担３径２階内任21.TextChanged, Text柱負担３径２階内任22.TextChanged
+    Private Sub Text柱負担３径２階内任21_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text柱負担３径２階内任21.TextChanged, Text柱負担３径２階内任22.TextChanged
         Label柱負担３径２階内任21.Text = ""
         Label柱負担３径２階内任22.Text = ""
         Label柱負担３径２階内任23.Text = ""
@@ -66,7 +66,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Same clearing for this group's first column.
     ''' </summary>
-    Private Sub Text柱負担３径１階外任11_TextChanged(ByVal ja As System.Object, ByVal jb As System.EventArgs) Handles Text柱負担３径１階外任11.TextChanged, Text柱負担３径１階外任12.TextChanged
+    Private Sub Text柱負担３径１階外任11_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text柱負担３径１階外任11.TextChanged, Text柱負担３径１階外任12.TextChanged
         Label柱負担３径１階外任11.Text = ""
         Label柱負担３径１階外任12.Text = ""
         Label柱負担３径１階外任13.Text = ""
@@ -80,7 +80,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Same clearing for this group's second column.
     ''' </summary>
-    Private Sub Text柱負担３径１階外任21_TextChanged(ByVal ja As System.Object, ByVal jb As System.EventArgs) Handles Text柱負担３径１階外任21.TextChanged, Text柱負担３径１階外任22.TextChanged
+    Private Sub Text柱負担３径１階外任21_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text柱負担３径１階外任21.TextChanged, Text柱負担３径１階外任22.TextChanged
         Label柱負担３径１階外任21.Text = ""
         Label柱負担３径１階外任22.Text = ""
         Label柱負担３径１階外任23.Text = ""
@@ -94,7 +94,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Same clearing for this group's first column.
     ''' </summary>
-    Private Sub Text柱負担３径１階内任11_TextChanged(ByVal ja As System.Object, ByVal jb As System.EventArgs) Handles Text柱負担３径１階内任11.TextChanged, Text柱負担３径１階内任12.TextChanged
+    Private Sub Text柱負担３径１階内任11_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text柱負担３径１階内任11.TextChanged, Text柱負担３径１階内任12.TextChanged
         Label柱負担３径１階内任11.Text = ""
         Label柱負担３径１階内任12.Text = ""
         Label柱負担３径１階内任13.Text = ""
@@ -108,7 +108,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Same clearing for this group's second column.
     ''' </summary>
-    Private Sub Text柱負担３径１階内任21_TextChanged(ByVal ja As System.Object, ByVal jb As System.EventArgs) Handles Text柱負担３径１階内任21.TextChanged, Text柱負担３径１階内任22.TextChanged
+    Private Sub Text柱負担３径１階内任21_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text柱負担３径１階内任21.TextChanged, Text柱負担３径１階内任22.TextChanged
         Label柱負担３径１階内任21.Text = ""
         Label柱負担３径１階内任22.Text = ""
         Label柱負担３径１階内任23.Text = ""
@@ -124,7 +124,7 @@ Partial Public Class maincad
     ''' scaled by the roof-area factor and the base value is shown; with it off, a fixed value is
     ''' used and the base label stays blank.
     ''' </summary>
-    Private Sub Combo簡易重量屋根仕様_SelectedIndexChanged(ByVal ja As System.Object, ByVal jb As System.EventArgs) Handles Combo簡易重量屋根仕様.SelectedIndexChanged
+    Private Sub Combo簡易重量屋根仕様_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Combo簡易重量屋根仕様.SelectedIndexChanged
         '軒の出1/18考慮の係数
 
         Dim JT As Single = 0.0#
@@ -205,7 +205,7 @@ Partial Public Class maincad
     ''' Clears the per-floor results first so an unmatched choice never shows values from the
     ''' previous finish.
     ''' </summary>
-    Private Sub Combo簡易重量外壁仕様_SelectedIndexChanged(ByVal ja As System.Object, ByVal jb As System.EventArgs) Handles Combo簡易重量外壁仕様.SelectedIndexChanged
+    Private Sub Combo簡易重量外壁仕様_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Combo簡易重量外壁仕様.SelectedIndexChanged
         Label簡易重量外壁荷重１階.Text = ""
         Label簡易重量外壁荷重２階.Text = ""
 
@@ -239,7 +239,7 @@ Partial Public Class maincad
     ''' Panel load follows the roof rule: scaled when the eave-slope check is on and the factor
     ''' exceeds 1.0.
     ''' </summary>
-    Private Sub Combo簡易重量太陽光_SelectedIndexChanged(ByVal ja As System.Object, ByVal jb As System.EventArgs) Handles Combo簡易重量太陽光.SelectedIndexChanged
+    Private Sub Combo簡易重量太陽光_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Combo簡易重量太陽光.SelectedIndexChanged
         '軒の出1/18考慮の係数
         Dim JT As Single = 0.0#
         Dim JG As Single = 0.0#
@@ -282,7 +282,7 @@ Partial Public Class maincad
 
     End Sub
 
-    Private Sub Combo簡易重量天井断熱_SelectedIndexChanged(ByVal ja As System.Object, ByVal jb As System.EventArgs) Handles Combo簡易重量天井断熱.SelectedIndexChanged
+    Private Sub Combo簡易重量天井断熱_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Combo簡易重量天井断熱.SelectedIndexChanged
 
         ' Read-only is reset first, so only その他 unlocks the field.
         Text簡易重量天井断熱荷重.ReadOnly = True
@@ -303,7 +303,7 @@ Partial Public Class maincad
 
     End Sub
 
-    Private Sub Combo簡易重量外壁断熱_SelectedIndexChanged(ByVal ja As System.Object, ByVal jb As System.EventArgs) Handles Combo簡易重量外壁断熱.SelectedIndexChanged
+    Private Sub Combo簡易重量外壁断熱_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Combo簡易重量外壁断熱.SelectedIndexChanged
         '元荷重の表示を消去
         Label簡易重量壁断熱荷重１階.Text = ""
         Label簡易重量壁断熱荷重２階.Text = ""

@@ -5,7 +5,7 @@ Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
     Private Sub 詳細柱負担モデル_Click( _
-        ByVal ja As Object, ByVal jb As System.EventArgs) _
+        ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles Button詳細柱負担計算1.Click
 
         Dim jdpscl As Single = 0

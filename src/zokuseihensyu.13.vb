@@ -14,7 +14,7 @@ Partial Public Class zokuseihensyu
     Private MustSelectAll As Boolean
 
     '壁可変グループチェック
-    Private Sub CheckBox1_CheckedChanged(ByVal aa As System.Object, ByVal ab As System.EventArgs) Handles CheckBox1.CheckedChanged
+    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1.CheckedChanged
 
         ' In these two modes a checked group forces the X direction and locks out Y.
         If (ma.mh.WorkSentakuSyile = 1) Or (ma.mh.WorkSentakuSyile = 9) Then '置き換えまたは壁可変グループ追加の時
@@ -39,7 +39,7 @@ Partial Public Class zokuseihensyu
     End Sub
 
     'ゾーン２チェック
-    Private Sub Checkゾーン２_CheckedChanged(ByVal aa As System.Object, ByVal ab As System.EventArgs) Handles Checkゾーン２.CheckedChanged
+    Private Sub Checkゾーン２_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Checkゾーン２.CheckedChanged
 
         ' Unchecking also clears the combined zone 2, 4 and 24 fields, not just the zone 2
         ' correction fields.
@@ -73,7 +73,7 @@ Partial Public Class zokuseihensyu
     End Sub
 
     '床見積り用の部屋名(フォーカスＧＥＴ）
-    Private Sub Combo部屋名_Click(ByVal aa As System.Object, ByVal ab As System.EventArgs) Handles Combo部屋名.Click
+    Private Sub Combo部屋名_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Combo部屋名.Click
 
         ' When Kaidate is 0, these three names are refused and the box is cleared.
         If (ma.mh.Kaidate = 0) And (Combo部屋名.Text = ml.TENJ_H() Or Combo部屋名.Text = ml.TENJ_Y() Or Combo部屋名.Text = ml.kfz()) Then
@@ -83,7 +83,7 @@ Partial Public Class zokuseihensyu
     End Sub
 
     '部屋名の追加
-    Private Sub Button部屋名_Click(ByVal aa As System.Object, ByVal ab As System.EventArgs) Handles ButtonRadio部屋名Bal.Click, Button部屋名削除.Click, Button部屋名追加.Click
+    Private Sub Button部屋名_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRadio部屋名Bal.Click, Button部屋名削除.Click, Button部屋名追加.Click
 
         ' Any error, including file I/O, ends here with MSG_ks16.
         On Error GoTo ERR_SUB
@@ -104,7 +104,7 @@ Partial Public Class zokuseihensyu
         ' With no file, delete stops here, while add goes on with an empty list and creates the
         ' file.
         If Dir(ma.mh.KihonFolder & ml.ұ) = "" Then
-            If aa.Tag = 1 Then
+            If sender.Tag = 1 Then
                 Exit Sub
             End If
         Else
@@ -128,7 +128,7 @@ Partial Public Class zokuseihensyu
         Dim i1
         ' Tag 0 adds, 1 deletes and 2 sets TENJ_H. Tag 2 is refused when Kaidate is 0, the same
         ' rule the combo click enforces.
-        If aa.Tag = 0 Then
+        If sender.Tag = 0 Then
             If MessageBox.Show(ml.MSG_kga5, ml.TENJ_kt, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then
                 Exit Sub
             End If
@@ -195,7 +195,7 @@ Partial Public Class zokuseihensyu
             My.Forms.maincad.List室名一覧.Items.Add(ml.TENJ_H)
             My.Forms.maincad.List室名一覧.Items.Add("")
 
-        ElseIf aa.Tag = 1 Then
+        ElseIf sender.Tag = 1 Then
             If MessageBox.Show(ml.MSG_kga7, ml.TENJ_kt, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then
                 Exit Sub
             End If
@@ -249,7 +249,7 @@ Partial Public Class zokuseihensyu
 
             My.Forms.maincad.List室名一覧.Items.Add(ml.TENJ_H)
             My.Forms.maincad.List室名一覧.Items.Add("")
-        ElseIf aa.Tag = 2 Then '２階の時
+        ElseIf sender.Tag = 2 Then '２階の時
             If ma.mh.Kaidate = 0 Then 'まず１階かどうかをチェック
                 MessageBox.Show(ml.MSG_kga16, ml.TENJ_k, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Combo部屋名.Text = ""
@@ -265,9 +265,9 @@ ERR_SUB:
     End Sub
 
     '斜め軸長増減のチェック
-    Private Sub Button増減_Click(ByVal aa As System.Object, ByVal ab As System.EventArgs) Handles Button7.Click, Button1.Click, Button2.Click, Button3.Click, Button4.Click, Button5.Click, Button6.Click
+    Private Sub Button増減_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click, Button1.Click, Button2.Click, Button3.Click, Button4.Click, Button5.Click, Button6.Click
 
-        If aa.Tag = 7 Then '斜め軸長からの増減時
+        If sender.Tag = 7 Then '斜め軸長からの増減時
             If Val(Text斜め軸長.Text) + Val(Text斜め軸増減.Text) <= 0 Then
                 MessageBox.Show(ml.MSG_kga3, ml.TENJ_k, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
@@ -297,47 +297,47 @@ ERR_SUB:
             jzn = Fix(Val(TextＹ方向長.Text) * 10) / 10
             jzl = Fix(Val(Text斜め軸長.Text) * 10) / 10
 
-        ElseIf aa.Tag = 1 Then
+        ElseIf sender.Tag = 1 Then
             ' Tags 1 to 3 store the current increments in defo.ZoGenChi, and tags 4 to 6 put them
             ' back in the boxes.
             ma.mh.ZoGenChi(0) = Val(TextＸ方向増減.Text)
-        ElseIf aa.Tag = 2 Then
+        ElseIf sender.Tag = 2 Then
             ma.mh.ZoGenChi(1) = Val(TextＹ方向増減.Text)
-        ElseIf aa.Tag = 3 Then
+        ElseIf sender.Tag = 3 Then
             ma.mh.ZoGenChi(2) = Val(Text斜め軸増減.Text)
-        ElseIf aa.Tag = 4 Then
+        ElseIf sender.Tag = 4 Then
             TextＸ方向増減.Text = Format(ma.mh.ZoGenChi(0), ml.җ)
-        ElseIf aa.Tag = 5 Then
+        ElseIf sender.Tag = 5 Then
             TextＹ方向増減.Text = Format(ma.mh.ZoGenChi(1), ml.җ)
-        ElseIf aa.Tag = 6 Then
+        ElseIf sender.Tag = 6 Then
             Text斜め軸増減.Text = Format(ma.mh.ZoGenChi(2), ml.җ)
         End If
     End Sub
 
     '合成ゾーン床見積り計算
-    Private Sub Text合成ゾーン_TextChanged(ByVal aa As System.Object, ByVal ab As System.EventArgs) Handles Text合成ゾーン１距離.TextChanged, Text合成ゾーン１床倍.TextChanged, Text合成ゾーン４距離.TextChanged, Text合成ゾーン４床倍.TextChanged, Text合成ゾーン３距離.TextChanged, Text合成ゾーン３床倍.TextChanged, Text合成ゾーン２距離.TextChanged, Text合成ゾーン２床倍.TextChanged
+    Private Sub Text合成ゾーン_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text合成ゾーン１距離.TextChanged, Text合成ゾーン１床倍.TextChanged, Text合成ゾーン４距離.TextChanged, Text合成ゾーン４床倍.TextChanged, Text合成ゾーン３距離.TextChanged, Text合成ゾーン３床倍.TextChanged, Text合成ゾーン２距離.TextChanged, Text合成ゾーン２床倍.TextChanged
 
         ' Tags come in pairs per zone, one for distance and one for multiplier: 2/3 zone 1, 6/7
         ' zone 2, 10/11 zone 3, 14/15 zone 4. The amount is multiplier times distance over 1000,
         ' so 2.5 and 1820 give 4.55.
-        If (aa.Tag = 2) Or (aa.Tag = 3) Then
+        If (sender.Tag = 2) Or (sender.Tag = 3) Then
             Text合成ゾーン１床量.Text = Format(Val(Text合成ゾーン１床倍.Text) * Val(Text合成ゾーン１距離.Text) / 1000, ml.kfa)
             ' Val reads empty or non-numeric text as 0, so an incomplete pair leaves the amount
             ' blank rather than 0.
             If Val(Text合成ゾーン１床量.Text) = 0 Then
                 Text合成ゾーン１床量.Text = ""
             End If
-        ElseIf (aa.Tag = 6) Or (aa.Tag = 7) Then
+        ElseIf (sender.Tag = 6) Or (sender.Tag = 7) Then
             Text合成ゾーン２床量.Text = Format(Val(Text合成ゾーン２床倍.Text) * Val(Text合成ゾーン２距離.Text) / 1000, ml.kfa)
             If Val(Text合成ゾーン２床量.Text) = 0 Then
                 Text合成ゾーン２床量.Text = ""
             End If
-        ElseIf (aa.Tag = 10) Or (aa.Tag = 11) Then
+        ElseIf (sender.Tag = 10) Or (sender.Tag = 11) Then
             Text合成ゾーン３床量.Text = Format(Val(Text合成ゾーン３床倍.Text) * Val(Text合成ゾーン３距離.Text) / 1000, ml.kfa)
             If Val(Text合成ゾーン３床量.Text) = 0 Then
                 Text合成ゾーン３床量.Text = ""
             End If
-        ElseIf (aa.Tag = 14) Or (aa.Tag = 15) Then
+        ElseIf (sender.Tag = 14) Or (sender.Tag = 15) Then
             Text合成ゾーン４床量.Text = Format(Val(Text合成ゾーン４床倍.Text) * Val(Text合成ゾーン４距離.Text) / 1000, ml.kfa)
             If Val(Text合成ゾーン４床量.Text) = 0 Then
                 Text合成ゾーン４床量.Text = ""
@@ -347,18 +347,18 @@ ERR_SUB:
     End Sub
 
     '数値入力時のチェック
-    Private Sub Text数値_KeyPress(ByVal aa As System.Object, ByVal ab As System.Windows.Forms.KeyPressEventArgs) Handles Text回転角度.KeyPress, Text火打Ｘオフセット.KeyPress, Text火打Ｙオフセット.KeyPress, TextＹ座標オフセット.KeyPress, TextＸ座標オフセット.KeyPress, Text物置高.KeyPress, TextＸ座標基準.KeyPress, TextＹ座標基準.KeyPress, Text斜め軸長.KeyPress, TextＹ方向長.KeyPress, TextＸ方向増減.KeyPress, TextＹ方向増減.KeyPress, Text斜め軸増減.KeyPress, TextBox1.KeyPress
+    Private Sub Text数値_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text回転角度.KeyPress, Text火打Ｘオフセット.KeyPress, Text火打Ｙオフセット.KeyPress, TextＹ座標オフセット.KeyPress, TextＸ座標オフセット.KeyPress, Text物置高.KeyPress, TextＸ座標基準.KeyPress, TextＹ座標基準.KeyPress, Text斜め軸長.KeyPress, TextＹ方向長.KeyPress, TextＸ方向増減.KeyPress, TextＹ方向増減.KeyPress, Text斜め軸増減.KeyPress, TextBox1.KeyPress
 
         '数値及び「小数点」及びマイナス記号以外は入力無効にする
-        If (ab.KeyChar < ml.kfb) Or (ab.KeyChar > ml.kfc) Then
-            If (ab.KeyChar <> ml.kfd) And (ab.KeyChar <> ml.kfe) And (ab.KeyChar <> ml.kfs) Then
-                ab.Handled = True
+        If (e.KeyChar < ml.kfb) Or (e.KeyChar > ml.kfc) Then
+            If (e.KeyChar <> ml.kfd) And (e.KeyChar <> ml.kfe) And (e.KeyChar <> ml.kfs) Then
+                e.Handled = True
             End If
         End If
     End Sub
 
     '理論間口選択のチェック
-    Private Sub Radio理論間口_CheckedChanged(ByVal aa As System.Object, ByVal ab As System.EventArgs) Handles Radioなし.CheckedChanged, RadioT1.CheckedChanged, RadioT2.CheckedChanged, RadioT3.CheckedChanged
+    Private Sub Radio理論間口_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radioなし.CheckedChanged, RadioT1.CheckedChanged, RadioT2.CheckedChanged, RadioT3.CheckedChanged
 
         ' All four buttons are reset first, so only the one matching the sender's Tag stays
         ' highlighted.
@@ -367,28 +367,28 @@ ERR_SUB:
         RadioT3.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
         Radioなし.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 
-        If aa.Tag = 0 Then
+        If sender.Tag = 0 Then
             RadioT1.BackColor = System.Drawing.Color.FromArgb(CType( _
             CType(192, Byte), Integer), CType( _
             CType(255, Byte), Integer), CType( _
             CType(255, Byte), Integer))
         End If
 
-        If aa.Tag = 1 Then
+        If sender.Tag = 1 Then
             RadioT2.BackColor = System.Drawing.Color.FromArgb(CType( _
             CType(192, Byte), Integer), CType( _
             CType(255, Byte), Integer), CType( _
             CType(255, Byte), Integer))
         End If
 
-        If aa.Tag = 2 Then
+        If sender.Tag = 2 Then
             RadioT3.BackColor = System.Drawing.Color.FromArgb(CType( _
             CType(192, Byte), Integer), CType( _
             CType(255, Byte), Integer), CType( _
             CType(255, Byte), Integer))
         End If
 
-        If aa.Tag = 3 Then
+        If sender.Tag = 3 Then
             Radioなし.BackColor = System.Drawing.Color.FromArgb(CType( _
             CType(192, Byte), Integer), CType( _
             CType(255, Byte), Integer), CType( _
