@@ -24,7 +24,7 @@ Partial Public Class maincad
         Try
 
 
-        '#203 直交線の開始座標を保持する
+        '直交線の開始座標を保持する
         If Radio軸組工法.Checked = True Then
             For i = 1 To 4
                 InaA(i) = Int(Val(imz(ipj, i)))

@@ -37,16 +37,11 @@ Partial Public Class maincad
             jc = Int(-iof / 2 + iof * ma.mh.GentenY)
 
             If ma.mh.ScaleHyoji = 0 And ma.mh.scaleFactor > 0.04 Then
-                '#2223
             ElseIf ma.mh.ScaleHyoji = 1 And ma.mh.scaleFactor > 0.045 Then
-                '#2223
             ElseIf ma.mh.ScaleHyoji = 2 And ma.mh.scaleFactor > 0.05 Then
-                '#2223
 
             ElseIf ma.mh.ScaleHyoji = 3 And ma.mh.scaleFactor > 0.055 Then
-                '#2223
             ElseIf ma.mh.ScaleHyoji = 4 And ma.mh.scaleFactor > 0.06 Then
-                '#2223
             Else
                 ' At or below the threshold for the current ScaleHyoji, the left and bottom edges
                 ' move in by 45 screen pixels. For example, at scaleFactor 0.03 that is 1500
