@@ -3,12 +3,12 @@ Imports System.IO
 Partial Public Class maincad
     Inherits Form
 
-    Private iok As Boolean
-    Private iqk As Integer
+    Private AutoSaveRunning As Boolean
+    Private SaveFolderKind As Integer
     Private Sub 建物重量環境設定削除ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 建物重量環境設定削除ToolStripMenuItem.Click
-        tgc()
+        SaveDefaultChitairyokuKankyo()
     End Sub
-    Private Sub tgc()
+    Private Sub SaveDefaultChitairyokuKankyo()
         ' Only the indices set here change; any index not listed keeps whatever value the array
         ' already held.
         ma.mh.ChitairyokuKankyo(1) = 3.0#
@@ -438,7 +438,7 @@ jp3:
 
         ' CInt raises an exception when the property named by kff cannot be converted to an
         ' integer.
-        iqk = CInt(CallByName(sender, ma.ml.kff, CallType.Get))
+        SaveFolderKind = CInt(CallByName(sender, ma.ml.kff, CallType.Get))
         ' The timer stays off while savefileALL runs and is turned back on only when automatic saving is
         ' enabled; HozonTime restarts from 0 either way.
         Timer2.Enabled = False
@@ -450,7 +450,7 @@ jp3:
         Else
             Timer2.Enabled = False
         End If
-        iok = False
+        AutoSaveRunning = False
         ma.mh.HozonTime = 0
 
         Panel設計概要.Select()

@@ -1,8 +1,8 @@
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
-    Dim iny As Graphics
-    Private Sub tlv()
+    Dim CanvasGraphics As Graphics
+    Private Sub DrawYukaKukakuForRoofMode()
 
         Dim jms(4) As Integer
         Dim myFont As System.Drawing.Font
@@ -54,7 +54,7 @@ Partial Public Class maincad
                             ' uses the unrounded values.
                             jms(itn) = Int(Val(mh.CadData(it3, itn)))
                         Next itn
-                        iny.DrawLine(myPen, jms(1), jms(2), jms(3), jms(4))
+                        CanvasGraphics.DrawLine(myPen, jms(1), jms(2), jms(3), jms(4))
                         ' The first matching line sets the area's extent, and later lines only
                         ' widen it. The extent is kept in mh.wxx1/wxx2/wyy1/wyy2.
                         If sid = 0 Then
@@ -97,7 +97,7 @@ Partial Public Class maincad
                         For itn = 1 To 4
                             jms(itn) = Int(Val(mh.CadData(it3, itn)))
                         Next itn
-                        iny.DrawLine(myPen, jms(1), jms(2), jms(3), jms(4))
+                        CanvasGraphics.DrawLine(myPen, jms(1), jms(2), jms(3), jms(4))
                         If sid = 0 Then
                             If Val(mh.CadData(it3, 1)) <= Val(mh.CadData(it3, 3)) Then
                                 mh.wxx1 = Val(mh.CadData(it3, 1))
@@ -138,7 +138,7 @@ Partial Public Class maincad
                 If sid <> 0 Then
                     ' Flipping the y axis keeps the label upright. The second ScaleTransform(1,
                     ' -1) after drawing cancels this one, so the two calls must stay paired.
-                    iny.ScaleTransform(1, -1)
+                    CanvasGraphics.ScaleTransform(1, -1)
                     ' The font size is recomputed here because the line loop above reuses it3 as
                     ' its counter.
                     it3 = 500
@@ -154,13 +154,13 @@ Partial Public Class maincad
                     jms(2) = Int((Val(mh.wyy1) + Val(mh.wyy2)) / 2)
                     ' Text wider than 3000 wraps before it is measured, so centring uses the
                     ' wrapped size.
-                    stringSize = iny.MeasureString(txt3mj, myFont, 3000, stringF)
+                    stringSize = CanvasGraphics.MeasureString(txt3mj, myFont, 3000, stringF)
                     sng1 = jms(1) - Math.Round(stringSize.Width / 2, 0)
                     ' The centre's y is negated to match the flipped axis, then half the text
                     ' height is subtracted so the label is centred vertically.
                     sng2 = -jms(2) - Math.Round(stringSize.Height / 2, 0)
-                    iny.DrawString(txt3mj, myFont, myBrush, sng1, sng2)
-                    iny.ScaleTransform(1, -1)
+                    CanvasGraphics.DrawString(txt3mj, myFont, myBrush, sng1, sng2)
+                    CanvasGraphics.ScaleTransform(1, -1)
                 End If
             Next mj
         End If

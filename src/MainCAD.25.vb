@@ -245,7 +245,7 @@ Partial Public Class maincad
     ''' </summary>
     Private Sub 内壁合計仕上重量()
         Dim wei As Single
-        iix = True
+        AutoCalcRunning = True
         If Val(Text内壁面積1.Text) > 0 Then
             wei = (Val(Text内壁仕上重量11.Text) + Val(Text内壁仕上重量12.Text) + Val(Text内壁仕上重量13.Text)) * Val(Text内壁面積1.Text)
             wei = Fix(wei * 100 + 0.9) / 100
@@ -264,7 +264,7 @@ Partial Public Class maincad
             Text内壁重量3.Text = Format(wei, ml.kfa())
             Text内壁採用重量3.Text = Format(wei, ml.kfa())
         End If
-        iix = False
+        AutoCalcRunning = False
     End Sub
     ''' <summary>
     ''' Also runs on every key press in Text内壁長2.
@@ -420,7 +420,7 @@ Partial Public Class maincad
                 mh.JisinBairitu(i, j) = 0
             Next
         Next
-        tfs()
+        UpdateJisinLabelsFromHayamiHyo()
     End Sub
 
     ''' <summary>

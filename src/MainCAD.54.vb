@@ -35,7 +35,7 @@ Partial Class maincad
             For i = 0 To 15
                 ma.mh.CadData(ma.mh.LineCount, i) = 0
             Next
-            tll()
+            CompactDrawingTables()
             GamenSaihyoji()
 
         ElseIf i = 2 Then
@@ -46,7 +46,7 @@ Partial Class maincad
             For i = 0 To 15
                 ma.mh.CadData(ma.mh.LineCount, i) = 0
             Next
-            tll()
+            CompactDrawingTables()
             GamenSaihyoji()
         End If
     End Sub

@@ -31,8 +31,8 @@ Partial Public Class maincad
         If mh.接続稼働Chk Then GoTo Gf
         If MessageBox.Show(ml.pri, ml.kfm, MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.OK Then
             ioj = True
-            If mh.KOJIFOLDACount > 0 Then tnq()
-            tmr()
+            If mh.KOJIFOLDACount > 0 Then SaveYomikomiRirekiFile()
+            DeleteUndoSnapshot()
             ' The count file holds two lines: an instance count, then a second value kept
             ' unchanged. A missing file counts as 1.
             If Dir(ipy & ml.µФ, FileAttribute.Normal) <> "" Then

@@ -9,7 +9,7 @@ Partial Public Class maincad
     ''' elastic radii and eccentricity ratios into the Seino_ arrays, and finally shows the current
     ''' floor's totals.
     ''' </summary>
-    Private Sub tpa()
+    Private Sub CalcJuntaiKabeRyo()
         Dim Chk As Integer
         Dim Chk2 As Integer
         Dim Chk3 As Integer
@@ -98,7 +98,7 @@ Partial Public Class maincad
             ma.mh.Seino_GosinY(Chk2) = ma.mh.GosinY(Chk2)
         Next Chk2
 
-        ' With no lines, the listing and the recalculation are skipped. toz() and the labels still
+        ' With no lines, the listing and the recalculation are skipped. CalcHituyoKabeRyo() and the labels still
         ' run, showing the zeroed totals.
         If ma.mh.LineCount <> 0 Then
             For Chk = 1 To ma.mh.LineCount
@@ -224,11 +224,11 @@ Jyunkabekeisan:
                                 ma.mh.Seino_KabeSyuturyokuData1Y(ma.mh.Seino_KabeMaisuDataY(1), 1) = ma.mh.CadData(Chk, 5)
                                 ma.mh.Seino_KabeSyuturyokuData1Y(ma.mh.Seino_KabeMaisuDataY(1), 2) = NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.CadData(Chk, 4) - ma.mh.CadData(Chk, 2)}, Nothing, Nothing, Nothing)
                                 ma.mh.Seino_KabeSyuturyokuData1Y(ma.mh.Seino_KabeMaisuDataY(1), 3) = Fix(ma.mh.CadData(Chk, 5) * NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.CadData(Chk, 4) - ma.mh.CadData(Chk, 2)}, Nothing, Nothing, Nothing) * 10) / 100
-                                ' ipj is set to the current line before tex() runs. The value
-                                ' tex() leaves in iou is then stored in column 4.
+                                ' ipj is set to the current line before SetJuntaiKabeLabelText() runs. The value
+                                ' SetJuntaiKabeLabelText() leaves in JuntaiKabeLabelText is then stored in column 4.
                                 ipj = Chk
-                                tex()
-                                ma.mh.Seino_KabeSyuturyokuData1Y(ma.mh.Seino_KabeMaisuDataY(1), 4) = iou
+                                SetJuntaiKabeLabelText()
+                                ma.mh.Seino_KabeSyuturyokuData1Y(ma.mh.Seino_KabeMaisuDataY(1), 4) = JuntaiKabeLabelText
                                 ' Column 8 holds Fix(factor * span * x1 / 10) / 1000. For example,
                                 ' factor 2, span 910 and x1 3640 give 662480, stored as 662.48.
                                 ma.mh.Seino_KabeSyuturyokuData1Y(ma.mh.Seino_KabeMaisuDataY(1), 8) = Fix(ma.mh.CadData(Chk, 5) * NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.CadData(Chk, 4) - ma.mh.CadData(Chk, 2)}, Nothing, Nothing, Nothing) * ma.mh.CadData(Chk, 1) / 10) / 1000
@@ -240,8 +240,8 @@ Jyunkabekeisan:
                                 ma.mh.Seino_KabeSyuturyokuData2Y(ma.mh.Seino_KabeMaisuDataY(2), 2) = NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.CadData(Chk, 4) - ma.mh.CadData(Chk, 2)}, Nothing, Nothing, Nothing)
                                 ma.mh.Seino_KabeSyuturyokuData2Y(ma.mh.Seino_KabeMaisuDataY(2), 3) = Fix(ma.mh.CadData(Chk, 5) * NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.CadData(Chk, 4) - ma.mh.CadData(Chk, 2)}, Nothing, Nothing, Nothing) * 10) / 100
                                 ipj = Chk
-                                tex()
-                                ma.mh.Seino_KabeSyuturyokuData2Y(ma.mh.Seino_KabeMaisuDataY(2), 4) = iou
+                                SetJuntaiKabeLabelText()
+                                ma.mh.Seino_KabeSyuturyokuData2Y(ma.mh.Seino_KabeMaisuDataY(2), 4) = JuntaiKabeLabelText
                                 ma.mh.Seino_KabeSyuturyokuData2Y(ma.mh.Seino_KabeMaisuDataY(2), 8) = Fix(ma.mh.CadData(Chk, 5) * NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.CadData(Chk, 4) - ma.mh.CadData(Chk, 2)}, Nothing, Nothing, Nothing) * ma.mh.CadData(Chk, 1) / 10) / 1000
                         End Select
 
@@ -339,8 +339,8 @@ Jyunkabekeisx:
                                     ma.mh.Seino_KabeSyuturyokuData1X(ma.mh.Seino_KabeMaisuDataX(1), 2) = NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.CadData(Chk, 3) - ma.mh.CadData(Chk, 1)}, Nothing, Nothing, Nothing)
                                     ma.mh.Seino_KabeSyuturyokuData1X(ma.mh.Seino_KabeMaisuDataX(1), 3) = Fix(ma.mh.CadData(Chk, 5) * NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.CadData(Chk, 3) - ma.mh.CadData(Chk, 1)}, Nothing, Nothing, Nothing) * 10) / 100
                                     ipj = Chk
-                                    tex()
-                                    ma.mh.Seino_KabeSyuturyokuData1X(ma.mh.Seino_KabeMaisuDataX(1), 4) = iou
+                                    SetJuntaiKabeLabelText()
+                                    ma.mh.Seino_KabeSyuturyokuData1X(ma.mh.Seino_KabeMaisuDataX(1), 4) = JuntaiKabeLabelText
                                     ma.mh.Seino_KabeSyuturyokuData1X(ma.mh.Seino_KabeMaisuDataX(1), 8) = Fix(ma.mh.CadData(Chk, 5) * NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.CadData(Chk, 3) - ma.mh.CadData(Chk, 1)}, Nothing, Nothing, Nothing) * ma.mh.CadData(Chk, 1) / 10) / 1000
                                 Case 2
                                     ma.mh.Seino_KabeMaisuDataX(2) = ma.mh.Seino_KabeMaisuDataX(2) + 1
@@ -350,8 +350,8 @@ Jyunkabekeisx:
                                     ma.mh.Seino_KabeSyuturyokuData2X(ma.mh.Seino_KabeMaisuDataX(2), 2) = NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.CadData(Chk, 3) - ma.mh.CadData(Chk, 1)}, Nothing, Nothing, Nothing)
                                     ma.mh.Seino_KabeSyuturyokuData2X(ma.mh.Seino_KabeMaisuDataX(2), 3) = Fix(ma.mh.CadData(Chk, 5) * NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.CadData(Chk, 3) - ma.mh.CadData(Chk, 1)}, Nothing, Nothing, Nothing) * 10) / 100
                                     ipj = Chk
-                                    tex()
-                                    ma.mh.Seino_KabeSyuturyokuData2X(ma.mh.Seino_KabeMaisuDataX(2), 4) = iou
+                                    SetJuntaiKabeLabelText()
+                                    ma.mh.Seino_KabeSyuturyokuData2X(ma.mh.Seino_KabeMaisuDataX(2), 4) = JuntaiKabeLabelText
                                     ma.mh.Seino_KabeSyuturyokuData2X(ma.mh.Seino_KabeMaisuDataX(2), 8) = Fix(ma.mh.CadData(Chk, 5) * NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.CadData(Chk, 3) - ma.mh.CadData(Chk, 1)}, Nothing, Nothing, Nothing) * ma.mh.CadData(Chk, 1) / 10) / 1000
                             End Select
                         Else
@@ -490,8 +490,8 @@ Jyunkabekeis:
                                     ma.mh.Seino_KabeSyuturyokuData1Y(ma.mh.Seino_KabeMaisuDataY(1), 2) = Ym
                                     ma.mh.Seino_KabeSyuturyokuData1Y(ma.mh.Seino_KabeMaisuDataY(1), 3) = Fix(ma.mh.CadData(Chk, 5) * Ym * 10) / 100
                                     ipj = Chk
-                                    tex()
-                                    ma.mh.Seino_KabeSyuturyokuData1Y(ma.mh.Seino_KabeMaisuDataY(1), 4) = iou
+                                    SetJuntaiKabeLabelText()
+                                    ma.mh.Seino_KabeSyuturyokuData1Y(ma.mh.Seino_KabeMaisuDataY(1), 4) = JuntaiKabeLabelText
                                     ma.mh.Seino_KabeSyuturyokuData1Y(ma.mh.Seino_KabeMaisuDataY(1), 8) = Fix(ma.mh.CadData(Chk, 5) * NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.CadData(Chk, 4) - ma.mh.CadData(Chk, 2)}, Nothing, Nothing, Nothing) * ma.mh.CadData(Chk, 1) / 10) / 1000
                                     ma.mh.Seino_KabeSyuturyokuData1Y(ma.mh.Seino_KabeMaisuDataY(1), 9) = 1
 
@@ -504,8 +504,8 @@ Jyunkabekeisny:
                                     ma.mh.Seino_KabeSyuturyokuData1X(ma.mh.Seino_KabeMaisuDataX(1), 2) = Xm
                                     ma.mh.Seino_KabeSyuturyokuData1X(ma.mh.Seino_KabeMaisuDataX(1), 3) = Fix(ma.mh.CadData(Chk, 5) * Xm * 10) / 100
                                     ipj = Chk
-                                    tex()
-                                    ma.mh.Seino_KabeSyuturyokuData1X(ma.mh.Seino_KabeMaisuDataX(1), 4) = iou
+                                    SetJuntaiKabeLabelText()
+                                    ma.mh.Seino_KabeSyuturyokuData1X(ma.mh.Seino_KabeMaisuDataX(1), 4) = JuntaiKabeLabelText
                                     ma.mh.Seino_KabeSyuturyokuData1X(ma.mh.Seino_KabeMaisuDataX(1), 8) = Fix(ma.mh.CadData(Chk, 5) * NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.CadData(Chk, 3) - ma.mh.CadData(Chk, 1)}, Nothing, Nothing, Nothing) * ma.mh.CadData(Chk, 1) / 10) / 1000
                                     ma.mh.Seino_KabeSyuturyokuData1X(ma.mh.Seino_KabeMaisuDataX(1), 9) = 1
                                 Case 2
@@ -517,8 +517,8 @@ Jyunkabekeisny:
                                     ma.mh.Seino_KabeSyuturyokuData2Y(ma.mh.Seino_KabeMaisuDataY(2), 2) = Ym
                                     ma.mh.Seino_KabeSyuturyokuData2Y(ma.mh.Seino_KabeMaisuDataY(2), 3) = Fix(ma.mh.CadData(Chk, 5) * Ym * 10) / 100
                                     ipj = Chk
-                                    tex()
-                                    ma.mh.Seino_KabeSyuturyokuData2Y(ma.mh.Seino_KabeMaisuDataY(2), 4) = iou
+                                    SetJuntaiKabeLabelText()
+                                    ma.mh.Seino_KabeSyuturyokuData2Y(ma.mh.Seino_KabeMaisuDataY(2), 4) = JuntaiKabeLabelText
                                     ma.mh.Seino_KabeSyuturyokuData2Y(ma.mh.Seino_KabeMaisuDataY(2), 8) = Fix(ma.mh.CadData(Chk, 5) * NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.CadData(Chk, 4) - ma.mh.CadData(Chk, 2)}, Nothing, Nothing, Nothing) * ma.mh.CadData(Chk, 1) / 10) / 1000
                                     ma.mh.Seino_KabeSyuturyokuData2Y(ma.mh.Seino_KabeMaisuDataY(2), 9) = 1
 
@@ -531,8 +531,8 @@ Jyunkabekeisn:
                                     ma.mh.Seino_KabeSyuturyokuData2X(ma.mh.Seino_KabeMaisuDataX(2), 2) = Xm
                                     ma.mh.Seino_KabeSyuturyokuData2X(ma.mh.Seino_KabeMaisuDataX(2), 3) = Fix(ma.mh.CadData(Chk, 5) * Xm * 10) / 100
                                     ipj = Chk
-                                    tex()
-                                    ma.mh.Seino_KabeSyuturyokuData2X(ma.mh.Seino_KabeMaisuDataX(2), 4) = iou
+                                    SetJuntaiKabeLabelText()
+                                    ma.mh.Seino_KabeSyuturyokuData2X(ma.mh.Seino_KabeMaisuDataX(2), 4) = JuntaiKabeLabelText
                                     ma.mh.Seino_KabeSyuturyokuData2X(ma.mh.Seino_KabeMaisuDataX(2), 8) = Fix(ma.mh.CadData(Chk, 5) * NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.CadData(Chk, 3) - ma.mh.CadData(Chk, 1)}, Nothing, Nothing, Nothing) * ma.mh.CadData(Chk, 1) / 10) / 1000
                                     ma.mh.Seino_KabeSyuturyokuData2X(ma.mh.Seino_KabeMaisuDataX(2), 9) = 1
                             End Select
@@ -726,10 +726,10 @@ kosikabeno:
             Next Chk2
         End If
 
-        toz()
+        CalcHituyoKabeRyo()
         SS.Dispose()
 
-        ' Mode 5 returns after toz() without touching the labels. Modes 1 and 9 both show the
+        ' Mode 5 returns after CalcHituyoKabeRyo() without touching the labels. Modes 1 and 9 both show the
         ' current floor's totals using the format from ma.ml.kfa().
         If ma.mh.WorkSentakuSyile = 5 Then Exit Sub
         If ma.mh.WorkSentakuSyile = 1 Then

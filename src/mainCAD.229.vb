@@ -50,10 +50,10 @@ Partial Public Class maincad
 
                     End If
 
-                    ' k counts cleared rows. tlq() and the redraw run only when at least one row
+                    ' k counts cleared rows. PackMensekiLineTables() and the redraw run only when at least one row
                     ' was cleared; otherwise an information message is shown instead.
                     If k > 0 Then
-                        tlq()
+                        PackMensekiLineTables()
                         GamenSaihyoji()
                     Else
                         MessageBox.Show(ma.ml.ngy, ma.ml.ғ,
@@ -89,7 +89,7 @@ Partial Public Class maincad
                 End If
             Next
             If k > 0 Then
-                tlq()
+                PackMensekiLineTables()
                 GamenSaihyoji()
             Else
                 System.Windows.Forms.MessageBox.Show(ma.ml.ngu, ma.ml.ғ,
@@ -119,7 +119,7 @@ Partial Public Class maincad
                 End If
             Next
             If k > 0 Then
-                tlq()
+                PackMensekiLineTables()
                 GamenSaihyoji()
             Else
                 System.Windows.Forms.MessageBox.Show(ma.ml.ngs, ma.ml.ғ,
@@ -218,7 +218,7 @@ Partial Public Class maincad
                 End If
             Next
             If k > 0 Then
-                tlq()
+                PackMensekiLineTables()
                 GamenSaihyoji()
             Else
                 System.Windows.Forms.MessageBox.Show(ma.ml.ngl, ma.ml.ғ,
@@ -248,7 +248,7 @@ Partial Public Class maincad
                 End If
             Next
             If k > 0 Then
-                tlq()
+                PackMensekiLineTables()
                 GamenSaihyoji()
             Else
                 System.Windows.Forms.MessageBox.Show(ma.ml.ngj, ma.ml.ғ,
@@ -261,11 +261,11 @@ Partial Public Class maincad
 #Region "フォーム関連イベント"
 
     '登録データセット
-    Private Sub toh()
+    Private Sub ResetJisinResultsAndChiikiKeisu()
 
         ' Clears every seismic and wall-weight result shown, zeroes Hoho1Kaberyo for all three
         ' floors and reloads the seismic zone factor from KankyoSettei(85). Label固有周期 and the
-        ' building height boxes are cleared only here, not in toi.
+        ' building height boxes are cleared only here, not in ClearJisinResultsForRecalc.
         LabelＰeR層.Text = ""
         LabelＰe2層.Text = ""
 
@@ -411,9 +411,9 @@ Partial Public Class maincad
     End Sub
 
     '再計算データセット
-    Private Sub toi()
+    Private Sub ClearJisinResultsForRecalc()
 
-        ' Same clearing as toh, but the zone factor box keeps what is entered and is only
+        ' Same clearing as ResetJisinResultsAndChiikiKeisu, but the zone factor box keeps what is entered and is only
         ' recoloured. Def地震地域係数, the height boxes and the 性能 factor box are left as they are.
         LabelＰeR層.Text = ""
         LabelＰe2層.Text = ""
@@ -521,7 +521,7 @@ Partial Public Class maincad
     '地耐力重量クリア
     Private Sub Button地耐力壁重量クリア_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button地耐力壁重量クリア.Click
 
-        ' Clears wall areas and weights for all three floors, then runs toh, so the zone factor is
+        ' Clears wall areas and weights for all three floors, then runs ResetJisinResultsAndChiikiKeisu, so the zone factor is
         ' also reset from KankyoSettei(85).
         Text外壁面積1.Text = ""
         Text外壁重量1.Text = ""
@@ -544,7 +544,7 @@ Partial Public Class maincad
         Text内壁重量3.Text = ""
         Text内壁採用重量3.Text = ""
 
-        toh()
+        ResetJisinResultsAndChiikiKeisu()
         Text地耐力平家.Text = ""
         Text地耐力その他.Text = ""
 

@@ -2,7 +2,7 @@ Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
     '毎回の計算実行ボタン
-    Private Sub tfx()
+    Private Sub TransferGaiyoInputs()
         Dim st1, st2 As String
         Dim i As Integer
         st1 = ""
@@ -27,7 +27,7 @@ Partial Public Class maincad
         If Val(Text地震地域係数.Text) < 1 Then Text地震地域係数.Text = ml.attent17
         If Val(Textばらつき.Text) < 1 Then Textばらつき.Text = ml.attent17
         '入力済の構面断面情報の単位グリッド間隔を修正
-        tfs()
+        UpdateJisinLabelsFromHayamiHyo()
 
         ' Truncates toward zero to one decimal place: 0.91 gives 9.1, Fix gives 9, so GRID becomes
         ' 0.9.
@@ -411,7 +411,7 @@ Partial Public Class maincad
     ''' does. Without the quick table (method 12) or a value in the row, the labels stay as they
     ''' are.
     ''' </summary>
-    Private Sub tfs()
+    Private Sub UpdateJisinLabelsFromHayamiHyo()
         Dim r, c As Integer
         Dim k As Single
         If Radio計算方法12.Checked = False Or mh.HayamiHyoChk = False Then Exit Sub

@@ -29,7 +29,7 @@ Partial Public Class maincad
             End If
             ' On success, control falls through to the closing steps below, which hide the panel
             ' and re-enable the menus.
-            wallSpecIndex = tneid : Call ApplyWallSpec()
+            wallSpecIndex = TokusyuKabeIndex : Call ApplyWallSpec()
 
         ElseIf sender.Tag = 2 Then
 
@@ -200,7 +200,7 @@ Partial Public Class maincad
                 End If
             End If
         Next
-        teo()
+        DrawTokusyuKabeTable()
         GamenSaihyoji()
     End Sub
 

@@ -5,7 +5,7 @@ Partial Public Class maincad
     ''' Enables or disables the twenty special wall buttons A to T from rows 0 to 19 of KabeYoso,
     ''' and sets the same tooltip text on both ToolTip1 and ToolTip2.
     ''' </summary>
-    Private Sub tfh()
+    Private Sub UpdateTokusyuKabeButtons()
         Dim i As Integer
         Dim k As Single = 0
         Dim s As String = ""

@@ -6,7 +6,7 @@ Partial Public Class maincad
     ''' lines whose kind is 41. Column 9 selects a height entry and column 10 selects a material
     ''' code. If Kaidate is neither 0 nor 1, column 5 is left unchanged.
     ''' </summary>
-    Private Sub tif()
+    Private Sub CalcJuntaiKabeBairitu()
         Dim ja(1) As Object
 
         If ma.mh.CadData(ma.mh.LineCount, 0) <> 41 Then Exit Sub

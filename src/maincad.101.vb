@@ -55,17 +55,17 @@ Partial Public Class maincad
                     ' Flipping Y makes text upright on the Y-up plan, so the label is drawn at
                     ' -pt(2). The second flip below restores the transform, because two flips
                     ' cancel. Each flip must stay paired with its restore.
-                    iny.ScaleTransform(1, -1)
+                    CanvasGraphics.ScaleTransform(1, -1)
                     mBrush = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
                     pt(1) = Int(Val(ma.mh.CadData(Kyo, 1))) '座標数値化①
                     pt(2) = Int(Val(ma.mh.CadData(Kyo, 2))) '座標数値化①
 
-                    SS = iny.MeasureString(SetugoNo, setugoFont, 3000, fmt)
+                    SS = CanvasGraphics.MeasureString(SetugoNo, setugoFont, 3000, fmt)
                     bx = pt(1) + 100
                     by = -pt(2) + 100
-                    iny.DrawString(SetugoNo, setugoFont, mBrush, bx, by)
+                    CanvasGraphics.DrawString(SetugoNo, setugoFont, mBrush, bx, by)
 
-                    iny.ScaleTransform(1, -1)
+                    CanvasGraphics.ScaleTransform(1, -1)
 
                 End If
 
@@ -129,7 +129,7 @@ Partial Public Class maincad
                     End If
                     If SetugoNo = ma.ml.kfs() Then SetugoNo = ma.ml.man() 'キャド図化 ？その他みつからない
 
-                    iny.ScaleTransform(1, -1)
+                    CanvasGraphics.ScaleTransform(1, -1)
 
 
                     ' Column 0 of Hyo3Kekka1 holds X and row 0 holds Y. Joint data starts at index
@@ -137,12 +137,12 @@ Partial Public Class maincad
                     ' becomes -3.
                     pt(1) = Int(Val(ma.mh.Hyo3Kekka1(jj + 2, 0))) '座標数値化①
                     pt(2) = Int(Val(ma.mh.Hyo3Kekka1(0, ii + 2))) '座標数値化②
-                    SS = iny.MeasureString(SetugoNo, setugoFont, 3000, fmt)
+                    SS = CanvasGraphics.MeasureString(SetugoNo, setugoFont, 3000, fmt)
 
                     bx = pt(1) + 100
                     by = -pt(2) + 100
-                    iny.DrawString(SetugoNo, setugoFont, mBrush, bx, by)
-                    iny.ScaleTransform(1, -1)
+                    CanvasGraphics.DrawString(SetugoNo, setugoFont, mBrush, bx, by)
+                    CanvasGraphics.ScaleTransform(1, -1)
 
                     ' Red regular is restored here because the label step may have switched to
                     ' blue bold.
@@ -168,19 +168,19 @@ Partial Public Class maincad
 
                         End If
 
-                        iny.ScaleTransform(1, -1)
+                        CanvasGraphics.ScaleTransform(1, -1)
                         pt(1) = Int(Val(ma.mh.Hyo3Kekka1(jj + 2, 0))) '座標数値化①
                         pt(2) = Int(Val(ma.mh.Hyo3Kekka1(0, ii + 2))) '座標数値化②
 
-                        SS = iny.MeasureString(SetugoNo, setugoFont, 3000, fmt)
+                        SS = CanvasGraphics.MeasureString(SetugoNo, setugoFont, 3000, fmt)
 
                         bx = pt(1) + 100
                         ' The value sits 300 units past the label's offset of 100, so the two
                         ' lines do not overlap.
                         by = -pt(2) + 400
 
-                        iny.DrawString(SetugoNo, setugoFont, mBrush, bx, by)
-                        iny.ScaleTransform(1, -1)
+                        CanvasGraphics.DrawString(SetugoNo, setugoFont, mBrush, bx, by)
+                        CanvasGraphics.ScaleTransform(1, -1)
                     End If
 TARGETB:
 
@@ -238,8 +238,8 @@ TARGETB:
                         ' These circles are drawn after the flip is undone, so they use +pt(2) and
                         ' centre on the joint. For example, a joint at (1000, 2000) fills the
                         ' 340-unit square from (830, 1830).
-                        iny.FillEllipse(mBrush, pt(1) - 170, pt(2) - 170, 170 * 2, 170 * 2)
-                        iny.DrawEllipse(mPen2, pt(1) - 170, pt(2) - 170, 170 * 2, 170 * 2)
+                        CanvasGraphics.FillEllipse(mBrush, pt(1) - 170, pt(2) - 170, 170 * 2, 170 * 2)
+                        CanvasGraphics.DrawEllipse(mPen2, pt(1) - 170, pt(2) - 170, 170 * 2, 170 * 2)
 
                     ElseIf ma.mh.Kaisu = 2 Then
 
@@ -261,8 +261,8 @@ TARGETB:
 
                         pt(1) = Int(Val(ma.mh.Hyo3Kekka1(jj + 2, 0))) '座標数値化①
                         pt(2) = Int(Val(ma.mh.Hyo3Kekka1(0, ii + 2))) '座標数値化②
-                        iny.FillEllipse(mBrush, pt(1) - 170, pt(2) - 170, 170 * 2, 170 * 2)
-                        iny.DrawEllipse(mPen2, pt(1) - 170, pt(2) - 170, 170 * 2, 170 * 2)
+                        CanvasGraphics.FillEllipse(mBrush, pt(1) - 170, pt(2) - 170, 170 * 2, 170 * 2)
+                        CanvasGraphics.DrawEllipse(mPen2, pt(1) - 170, pt(2) - 170, 170 * 2, 170 * 2)
 
                     End If
 

@@ -12,7 +12,7 @@ Partial Public Class maincad
     ''' Draws every opening (column 0 = 7) on the current floor (column 8 = Kaisu) as a rectangle
     ''' grown 60 units past its two corners on every side.
     ''' </summary>
-    Private Sub tos()
+    Private Sub DrawBeamRects()
 
         Dim i As Integer
 
@@ -45,16 +45,16 @@ Partial Public Class maincad
                 If mh.CadData(i, 7) = 5 Then
                     br1.Dispose()
                     br1 = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 204, 255)))
-                    iny.FillRectangle(br1, r)
+                    CanvasGraphics.FillRectangle(br1, r)
                     Pe1.Dispose()
                     Pe1 = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
                     Pe1.Width = 50
-                    iny.DrawRectangle(Pe1, r)
+                    CanvasGraphics.DrawRectangle(Pe1, r)
                 Else
                     Pe1.Dispose()
                     Pe1 = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 255)))
                     Pe1.Width = 50
-                    iny.DrawRectangle(Pe1, r)
+                    CanvasGraphics.DrawRectangle(Pe1, r)
                 End If
             End If
 
@@ -69,7 +69,7 @@ Partial Public Class maincad
     ''' Draws the current floor's braces (column 0 = 12) with end circles and a label, then counts
     ''' the distinct values of column 9.
     ''' </summary>
-    Private Sub tkt()
+    Private Sub DrawHiutiBraces()
 
         Dim i As Integer
         Dim p(4) As Integer
@@ -122,30 +122,30 @@ Partial Public Class maincad
                     p(n) = Int(Val(mh.CadData(i, n)))
                 Next
 
-                iny.DrawLine(Pen2, p(1), p(2), p(3), p(4))
+                CanvasGraphics.DrawLine(Pen2, p(1), p(2), p(3), p(4))
 
                 ' Each 150-wide circle is centred 53 beyond its end in x and 22 in y, pointing
                 ' away from the line. Lines with equal x or equal y match no branch and get no
                 ' circles.
                 If mh.CadData(i, 1) < mh.CadData(i, 3) AndAlso mh.CadData(i, 2) < mh.CadData(i, 4) Then
 
-                    iny.DrawEllipse(Pen2, p(1) - 128, p(2) - 97, 150, 150)
-                    iny.DrawEllipse(Pen2, p(3) - 22, p(4) - 53, 150, 150)
+                    CanvasGraphics.DrawEllipse(Pen2, p(1) - 128, p(2) - 97, 150, 150)
+                    CanvasGraphics.DrawEllipse(Pen2, p(3) - 22, p(4) - 53, 150, 150)
 
                 ElseIf mh.CadData(i, 1) < mh.CadData(i, 3) AndAlso mh.CadData(i, 2) > mh.CadData(i, 4) Then
 
-                    iny.DrawEllipse(Pen2, p(1) - 128, p(2) - 53, 150, 150)
-                    iny.DrawEllipse(Pen2, p(3) - 22, p(4) - 97, 150, 150)
+                    CanvasGraphics.DrawEllipse(Pen2, p(1) - 128, p(2) - 53, 150, 150)
+                    CanvasGraphics.DrawEllipse(Pen2, p(3) - 22, p(4) - 97, 150, 150)
 
                 ElseIf mh.CadData(i, 1) > mh.CadData(i, 3) AndAlso mh.CadData(i, 2) < mh.CadData(i, 4) Then
 
-                    iny.DrawEllipse(Pen2, p(1) - 22, p(2) - 97, 150, 150)
-                    iny.DrawEllipse(Pen2, p(3) - 128, p(4) - 53, 150, 150)
+                    CanvasGraphics.DrawEllipse(Pen2, p(1) - 22, p(2) - 97, 150, 150)
+                    CanvasGraphics.DrawEllipse(Pen2, p(3) - 128, p(4) - 53, 150, 150)
 
                 ElseIf mh.CadData(i, 1) > mh.CadData(i, 3) AndAlso mh.CadData(i, 2) > mh.CadData(i, 4) Then
 
-                    iny.DrawEllipse(Pen2, p(1) - 22, p(2) - 53, 150, 150)
-                    iny.DrawEllipse(Pen2, p(3) - 128, p(4) - 97, 150, 150)
+                    CanvasGraphics.DrawEllipse(Pen2, p(1) - 22, p(2) - 53, 150, 150)
+                    CanvasGraphics.DrawEllipse(Pen2, p(3) - 128, p(4) - 97, 150, 150)
 
                 End If
 
@@ -153,7 +153,7 @@ Partial Public Class maincad
                 ll(mh.CadData(i, 9)) = 1
 
                 ' Flips y so the text reads upright; the second flip below restores the transform.
-                iny.ScaleTransform(1, -1)
+                CanvasGraphics.ScaleTransform(1, -1)
 
                 If mh.CadData(i, 9) = 0 Or mh.CadData(i, 9) = 3 Then
                     mes = ml.oyv
@@ -163,15 +163,15 @@ Partial Public Class maincad
                     mes = ml.myi
                 End If
 
-                sz = iny.MeasureString(mes, fon, 1000, sf)
+                sz = CanvasGraphics.MeasureString(mes, fon, 1000, sf)
 
                 Spxw = (Val(mh.CadData(i, 1)) + Val(mh.CadData(i, 3))) / 2 - sz.Width / 2
                 ' Negated because y is mirrored while the text is drawn.
                 Spyw = -(Val(mh.CadData(i, 2)) + Val(mh.CadData(i, 4))) / 2 - sz.Height / 2
 
-                iny.DrawString(mes, fon, BR1, Spxw, Spyw)
+                CanvasGraphics.DrawString(mes, fon, BR1, Spxw, Spyw)
 
-                iny.ScaleTransform(1, -1)
+                CanvasGraphics.ScaleTransform(1, -1)
 
             End If
 
@@ -199,7 +199,7 @@ Partial Public Class maincad
     ''' Redraws the current floor's braces in grey, with the same end circles but no labels or
     ''' count.
     ''' </summary>
-    Private Sub tku()
+    Private Sub DrawHiutiBracesGrey()
 
         Dim i As Integer, j As Integer
         Dim lop As Integer = 0, op As Integer = 0
@@ -226,20 +226,20 @@ Partial Public Class maincad
                     te(j) = Int(Val(mh.CadData(i, j)))
                 Next
 
-                iny.DrawLine(Pen2, te(1), te(2), te(3), te(4))
+                CanvasGraphics.DrawLine(Pen2, te(1), te(2), te(3), te(4))
 
                 If mh.CadData(i, 1) < mh.CadData(i, 3) AndAlso mh.CadData(i, 2) < mh.CadData(i, 4) Then
-                    iny.DrawEllipse(Pen2, te(1) - 128, te(2) - 97, 150, 150)
-                    iny.DrawEllipse(Pen2, te(3) - 22, te(4) - 53, 150, 150)
+                    CanvasGraphics.DrawEllipse(Pen2, te(1) - 128, te(2) - 97, 150, 150)
+                    CanvasGraphics.DrawEllipse(Pen2, te(3) - 22, te(4) - 53, 150, 150)
                 ElseIf mh.CadData(i, 1) < mh.CadData(i, 3) AndAlso mh.CadData(i, 2) > mh.CadData(i, 4) Then
-                    iny.DrawEllipse(Pen2, te(1) - 128, te(2) - 53, 150, 150)
-                    iny.DrawEllipse(Pen2, te(3) - 22, te(4) - 97, 150, 150)
+                    CanvasGraphics.DrawEllipse(Pen2, te(1) - 128, te(2) - 53, 150, 150)
+                    CanvasGraphics.DrawEllipse(Pen2, te(3) - 22, te(4) - 97, 150, 150)
                 ElseIf mh.CadData(i, 1) > mh.CadData(i, 3) AndAlso mh.CadData(i, 2) < mh.CadData(i, 4) Then
-                    iny.DrawEllipse(Pen2, te(1) - 22, te(2) - 97, 150, 150)
-                    iny.DrawEllipse(Pen2, te(3) - 128, te(4) - 53, 150, 150)
+                    CanvasGraphics.DrawEllipse(Pen2, te(1) - 22, te(2) - 97, 150, 150)
+                    CanvasGraphics.DrawEllipse(Pen2, te(3) - 128, te(4) - 53, 150, 150)
                 ElseIf mh.CadData(i, 1) > mh.CadData(i, 3) AndAlso mh.CadData(i, 2) > mh.CadData(i, 4) Then
-                    iny.DrawEllipse(Pen2, te(1) - 22, te(2) - 53, 150, 150)
-                    iny.DrawEllipse(Pen2, te(3) - 128, te(4) - 97, 150, 150)
+                    CanvasGraphics.DrawEllipse(Pen2, te(1) - 22, te(2) - 53, 150, 150)
+                    CanvasGraphics.DrawEllipse(Pen2, te(3) - 128, te(4) - 97, 150, 150)
                 End If
 
             End If

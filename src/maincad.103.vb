@@ -2,12 +2,12 @@ Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Finds the element nearest the click at (imq, imr). Its index goes to imv (CadData row,
-    ''' 1-based, 0 for none), imx (MensekiData row, 0-based, -1 for none) or imy (KabetyoData row,
-    ''' 0-based, -1 for none). At most one of them is set. When the hit is snapped, imq and imr are
+    ''' Finds the element nearest the click at (ClickX, ClickY). Its index goes to PickedCadRow (CadData row,
+    ''' 1-based, 0 for none), PickedMensekiRow (MensekiData row, 0-based, -1 for none) or PickedKabetyoRow (KabetyoData row,
+    ''' 0-based, -1 for none). At most one of them is set. When the hit is snapped, ClickX and ClickY are
     ''' replaced by the snapped point.
     ''' </summary>
-    Private Sub tkv()
+    Private Sub PickNearestElement()
         Dim eps As Double
         Dim cross As Double
         Dim radius As Double
@@ -34,24 +34,24 @@ Partial Public Class maincad
         Dim y1 As Double = 0
         x2 = 0
         Dim y2 As Double = 0
-        ' Work styles 1, 2, 4, 5 and 18 always search here. Any other style hands off to tlp while
+        ' Work styles 1, 2, 4, 5 and 18 always search here. Any other style hands off to PickNearestDxfLine while
         ' the back-data view is checked.
         If ma.mh.WorkStyle = 1 Or ma.mh.WorkStyle = 2 Or ma.mh.WorkStyle = 4 Or ma.mh.WorkStyle = 5 Or ma.mh.WorkStyle = 18 Then
         ElseIf バックデータ表示ToolStripMenuItem.Checked = True Then
-            Call tlp()
+            Call PickNearestDxfLine()
             Exit Sub
         End If
 
         ' Reset the results first so that any early exit reports no hit. CadData rows start at 1,
         ' so 0 means none there; the other two lists start at 0 and use -1.
-        imx = -1
-        imy = -1
-        imv = 0
+        PickedMensekiRow = -1
+        PickedKabetyoRow = -1
+        PickedCadRow = 0
         eps = 0.000001
-        ' Keep the raw click. imq and imr get overwritten by the snapped point, and every test
+        ' Keep the raw click. ClickX and ClickY get overwritten by the snapped point, and every test
         ' below must use the original position.
-        pickX = imq
-        Dim pickY As Double = imr
+        pickX = ClickX
+        Dim pickY As Double = ClickY
         Dim relY As Double
         Dim hitY As Double
         ' Append ina rows from imz after the committed lines so the search sees them too; only
@@ -429,12 +429,12 @@ coordCheck:
                             End If
                         End If
 
-                        ' Set before the optional snap so the hit is reported whether or not imq
-                        ' and imr change.
-                        imv = idx
+                        ' Set before the optional snap so the hit is reported whether or not ClickX
+                        ' and ClickY change.
+                        PickedCadRow = idx
 
                         ' These work styles snap only with PointStyle 5; all others keep the raw
-                        ' click in imq and imr.
+                        ' click in ClickX and ClickY.
                         If (ma.mh.WorkStyle = 0 Or ma.mh.WorkStyle = 3 Or ma.mh.WorkStyle = 7 Or ma.mh.WorkStyle = 8 Or ma.mh.WorkStyle = 9 Or ma.mh.WorkStyle = 10 Or ma.mh.WorkStyle = 11 Or ma.mh.WorkStyle = 12 Or ma.mh.WorkStyle = 13 Or ma.mh.WorkStyle = 14 Or ma.mh.WorkStyle = 15 Or ma.mh.WorkStyle = 16 Or ma.mh.WorkStyle = 17 Or ma.mh.WorkStyle = 34 Or _
                             ma.mh.WorkStyle = 25 Or ma.mh.WorkStyle = 26 Or ma.mh.WorkStyle = 27 Or ma.mh.WorkStyle = 28 Or ma.mh.WorkStyle = 29 Or ma.mh.WorkStyle = 30 Or ma.mh.WorkStyle = 78 Or ma.mh.WorkStyle = 110 Or ma.mh.WorkStyle = 111) And ma.mh.PointStyle = 5 Then
 
@@ -462,8 +462,8 @@ coordCheck:
                             ' segment. Fix truncates toward zero at 0.1. Click (50,12) on
                             ' (0,0)-(100,0) gives t 0.5 and (50, 0); 12.37 would become 12.3 and
                             ' -12.37 would become -12.3.
-                            imq = Fix((hitXs(0) + hitXs(1)) / 2 * 10) / 10
-                            imr = Fix((hitYs(0) + hitYs(1)) / 2 * 10) / 10
+                            ClickX = Fix((hitXs(0) + hitXs(1)) / 2 * 10) / 10
+                            ClickY = Fix((hitYs(0) + hitYs(1)) / 2 * 10) / 10
 
                         End If
 
@@ -488,8 +488,8 @@ coordCheck:
                                 hitYs(j) = hitY
 
                             Next
-                            imq = Fix((hitXs(0) + hitXs(1)) / 2 * 10) / 10
-                            imr = Fix((hitYs(0) + hitYs(1)) / 2 * 10) / 10
+                            ClickX = Fix((hitXs(0) + hitXs(1)) / 2 * 10) / 10
+                            ClickY = Fix((hitYs(0) + hitYs(1)) / 2 * 10) / 10
                         End If
 
                         ' With ijb above 0 the result is final and the pair check is skipped.
@@ -559,7 +559,7 @@ coordCheck:
                                     Continue For
                                 End If
                             End If
-                            imx = idx
+                            PickedMensekiRow = idx
 
                             ' Areas always snap to the foot of the perpendicular, whatever the
                             ' work style.
@@ -576,8 +576,8 @@ coordCheck:
                                 hitXs(j) = hitX
                                 hitYs(j) = hitY
                             Next
-                            imq = Fix((hitXs(0) + hitXs(1)) / 2 * 10) / 10
-                            imr = Fix((hitYs(0) + hitYs(1)) / 2 * 10) / 10
+                            ClickX = Fix((hitXs(0) + hitXs(1)) / 2 * 10) / 10
+                            ClickY = Fix((hitYs(0) + hitYs(1)) / 2 * 10) / 10
                             GoTo searchDone
                         End If
                     Next
@@ -638,7 +638,7 @@ coordCheck:
                                 End If
 
                             End If
-                            imy = idx
+                            PickedKabetyoRow = idx
 
                             disc = Math.Sqrt(disc)
                             For j = 0 To 1
@@ -653,8 +653,8 @@ coordCheck:
                                 hitXs(j) = hitX
                                 hitYs(j) = hitY
                             Next
-                            imq = Fix((hitXs(0) + hitXs(1)) / 2 * 10) / 10
-                            imr = Fix((hitYs(0) + hitYs(1)) / 2 * 10) / 10
+                            ClickX = Fix((hitXs(0) + hitXs(1)) / 2 * 10) / 10
+                            ClickY = Fix((hitYs(0) + hitYs(1)) / 2 * 10) / 10
                             GoTo searchDone
                         End If
                     Next
@@ -673,32 +673,32 @@ searchDone:
         ' line on the same storey has the same two ends within SakuzuGosa, in the same or the
         ' reverse direction. If the pick is not type 41, the loop finds nothing and the flag stays
         ' false.
-        If ma.mh.WorkSentakuSyile = 9 And imv <> 0 Then
+        If ma.mh.WorkSentakuSyile = 9 And PickedCadRow <> 0 Then
             ma.mh.Jun2TairyokuChk = False
             If ma.mh.LineCount <> 0 Then
                 For idx = 1 To ma.mh.LineCount
-                    If ma.mh.CadData(imv, 0) = 41 And ma.mh.CadData(idx, 0) = 4 And _
-                            ma.mh.CadData(imv, 8) = ma.mh.CadData(idx, 8) And _
-                            ma.mh.CadData(imv, 1) - ma.mh.SakuzuGosa <= ma.mh.CadData(idx, 1) And _
-                            ma.mh.CadData(imv, 1) + ma.mh.SakuzuGosa >= ma.mh.CadData(idx, 1) And _
-                            ma.mh.CadData(imv, 2) - ma.mh.SakuzuGosa <= ma.mh.CadData(idx, 2) And _
-                            ma.mh.CadData(imv, 2) + ma.mh.SakuzuGosa >= ma.mh.CadData(idx, 2) And _
-                            ma.mh.CadData(imv, 3) - ma.mh.SakuzuGosa <= ma.mh.CadData(idx, 3) And _
-                            ma.mh.CadData(imv, 3) + ma.mh.SakuzuGosa >= ma.mh.CadData(idx, 3) And _
-                            ma.mh.CadData(imv, 4) - ma.mh.SakuzuGosa <= ma.mh.CadData(idx, 4) And _
-                            ma.mh.CadData(imv, 4) + ma.mh.SakuzuGosa >= ma.mh.CadData(idx, 4) Then
+                    If ma.mh.CadData(PickedCadRow, 0) = 41 And ma.mh.CadData(idx, 0) = 4 And _
+                            ma.mh.CadData(PickedCadRow, 8) = ma.mh.CadData(idx, 8) And _
+                            ma.mh.CadData(PickedCadRow, 1) - ma.mh.SakuzuGosa <= ma.mh.CadData(idx, 1) And _
+                            ma.mh.CadData(PickedCadRow, 1) + ma.mh.SakuzuGosa >= ma.mh.CadData(idx, 1) And _
+                            ma.mh.CadData(PickedCadRow, 2) - ma.mh.SakuzuGosa <= ma.mh.CadData(idx, 2) And _
+                            ma.mh.CadData(PickedCadRow, 2) + ma.mh.SakuzuGosa >= ma.mh.CadData(idx, 2) And _
+                            ma.mh.CadData(PickedCadRow, 3) - ma.mh.SakuzuGosa <= ma.mh.CadData(idx, 3) And _
+                            ma.mh.CadData(PickedCadRow, 3) + ma.mh.SakuzuGosa >= ma.mh.CadData(idx, 3) And _
+                            ma.mh.CadData(PickedCadRow, 4) - ma.mh.SakuzuGosa <= ma.mh.CadData(idx, 4) And _
+                            ma.mh.CadData(PickedCadRow, 4) + ma.mh.SakuzuGosa >= ma.mh.CadData(idx, 4) Then
                         ma.mh.Jun2TairyokuChk = True
                         Exit Sub
-                    ElseIf ma.mh.CadData(imv, 0) = 41 And ma.mh.CadData(idx, 0) = 4 And _
-                            ma.mh.CadData(imv, 8) = ma.mh.CadData(idx, 8) And _
-                           ma.mh.CadData(imv, 1) - ma.mh.SakuzuGosa <= ma.mh.CadData(idx, 3) And _
-                           ma.mh.CadData(imv, 1) + ma.mh.SakuzuGosa >= ma.mh.CadData(idx, 3) And _
-                           ma.mh.CadData(imv, 2) - ma.mh.SakuzuGosa <= ma.mh.CadData(idx, 4) And _
-                           ma.mh.CadData(imv, 2) + ma.mh.SakuzuGosa >= ma.mh.CadData(idx, 4) And _
-                           ma.mh.CadData(imv, 3) - ma.mh.SakuzuGosa <= ma.mh.CadData(idx, 1) And _
-                           ma.mh.CadData(imv, 3) + ma.mh.SakuzuGosa >= ma.mh.CadData(idx, 1) And _
-                           ma.mh.CadData(imv, 4) - ma.mh.SakuzuGosa <= ma.mh.CadData(idx, 2) And _
-                           ma.mh.CadData(imv, 4) + ma.mh.SakuzuGosa >= ma.mh.CadData(idx, 2) Then
+                    ElseIf ma.mh.CadData(PickedCadRow, 0) = 41 And ma.mh.CadData(idx, 0) = 4 And _
+                            ma.mh.CadData(PickedCadRow, 8) = ma.mh.CadData(idx, 8) And _
+                           ma.mh.CadData(PickedCadRow, 1) - ma.mh.SakuzuGosa <= ma.mh.CadData(idx, 3) And _
+                           ma.mh.CadData(PickedCadRow, 1) + ma.mh.SakuzuGosa >= ma.mh.CadData(idx, 3) And _
+                           ma.mh.CadData(PickedCadRow, 2) - ma.mh.SakuzuGosa <= ma.mh.CadData(idx, 4) And _
+                           ma.mh.CadData(PickedCadRow, 2) + ma.mh.SakuzuGosa >= ma.mh.CadData(idx, 4) And _
+                           ma.mh.CadData(PickedCadRow, 3) - ma.mh.SakuzuGosa <= ma.mh.CadData(idx, 1) And _
+                           ma.mh.CadData(PickedCadRow, 3) + ma.mh.SakuzuGosa >= ma.mh.CadData(idx, 1) And _
+                           ma.mh.CadData(PickedCadRow, 4) - ma.mh.SakuzuGosa <= ma.mh.CadData(idx, 2) And _
+                           ma.mh.CadData(PickedCadRow, 4) + ma.mh.SakuzuGosa >= ma.mh.CadData(idx, 2) Then
                         ma.mh.Jun2TairyokuChk = True
                         Exit Sub
                     End If

@@ -2,10 +2,10 @@ Partial Public Class maincad
     Inherits Form
 
     ''' <summary>
-    ''' Finds the area or wall-length line nearest the point (imq, imr) on the current floor and
-    ''' leaves its 1-based row number in imv, or 0 when nothing is hit.
+    ''' Finds the area or wall-length line nearest the point (ClickX, ClickY) on the current floor and
+    ''' leaves its 1-based row number in PickedCadRow, or 0 when nothing is hit.
     ''' </summary>
-    Private Sub tkw()
+    Private Sub PickNearestMensekiKabetyo()
 
         Dim xx As Double
         Dim yy As Double
@@ -23,15 +23,15 @@ Partial Public Class maincad
         Dim hh, sq, nnx, nny As Double
         Dim pp(1), qq(1)
 
-        imv = 0
+        PickedCadRow = 0
         ' ee must exceed this tolerance. A zero-length row has bb = 0, which makes cc and ee both
         ' 0, so it never matches. Rows zeroed by a delete are therefore never picked again.
         kx = 1.0E-06
-        xx = imq
-        yy = imr
+        xx = ClickX
+        yy = ClickY
 
         ' Mode 12 searches areas and mode 13 searches wall lengths. Any other mode leaves cnt at 0
-        ' and exits with imv = 0.
+        ' and exits with PickedCadRow = 0.
         If mh.WorkSentakuSyile = 12 Then
             cnt = mh.MensekiCount '面積の数
         ElseIf mh.WorkSentakuSyile = 13 Then
@@ -41,7 +41,7 @@ Partial Public Class maincad
         If cnt = 0 Then Exit Sub
 
         ' The search radius grows in steps of 10 up to Gosa, so the first line inside the smallest
-        ' radius wins. If Gosa is below 10, no pass runs and imv stays 0.
+        ' radius wins. If Gosa is below 10, no pass runs and PickedCadRow stays 0.
         For asx = 10 To mh.Gosa Step 10
             For ix = 0 To cnt - 1
                 If mh.WorkSentakuSyile = 12 Then
@@ -116,7 +116,7 @@ Partial Public Class maincad
                         End If
 
                         ' 1-based so that 0 can mean no hit.
-                        imv = ix + 1
+                        PickedCadRow = ix + 1
                         GoTo lbl_wfbunkatu_kakari_end
                     End If
                 End If
@@ -134,21 +134,21 @@ lbl_wfbunkatu_kakari_end:
     ''' Selects the wall-length line under the click, highlights it and stores its ends in
     ''' WWxx1/WWyy1 and WWxx2/WWyy2. It beeps when nothing is hit.
     ''' </summary>
-    Private Sub tlb()
+    Private Sub SelectKabetyoLine()
         If mh.KabetyoCount = 0 Then Exit Sub
         GamenSaihyoji()
-        tlc()
-        tkw()
-        If imv = 0 Then
+        ClearKabetyoMarks()
+        PickNearestMensekiKabetyo()
+        If PickedCadRow = 0 Then
             mh.SentakuZumiChk = False
             System.Console.Beep()
             Exit Sub
         End If
 
         mh.SentakuZumiChk = True
-        ' tlc has already cleared column 9 on every row, so only this line carries the mark 5.
-        mh.KabetyoData(imv - 1, 9) = 5
-        mh.WWorkLine = imv - 1
+        ' ClearKabetyoMarks has already cleared column 9 on every row, so only this line carries the mark 5.
+        mh.KabetyoData(PickedCadRow - 1, 9) = 5
+        mh.WWorkLine = PickedCadRow - 1
 
         ' The ends are stored with the smaller x first. When both x values are equal, the stored
         ' order is kept.
@@ -171,7 +171,7 @@ lbl_wfbunkatu_kakari_end:
 
     End Sub
 
-    Private Sub tlc()
+    Private Sub ClearKabetyoMarks()
         Dim ix As Integer
         Dim reccount As Integer
         Dim tmpstr As String
@@ -189,18 +189,18 @@ lbl_wfbunkatu_kakari_end:
     ''' Deletes the line under the click. In mode 13 the row is copied into row 1 of imz and then
     ''' zeroed, not removed, so KabetyoCount does not change.
     ''' </summary>
-    Private Sub tle()
-        tkw()
-        If imv > 0 Then
+    Private Sub DeleteMensekiKabetyoLine()
+        PickNearestMensekiKabetyo()
+        If PickedCadRow > 0 Then
             If mh.WorkSentakuSyile = 13 Then
                 Dim jj As Integer
                 For jj = 0 To 9
-                    imz(1, jj) = mh.KabetyoData(imv - 1, jj)
-                    mh.KabetyoData(imv - 1, jj) = 0
+                    imz(1, jj) = mh.KabetyoData(PickedCadRow - 1, jj)
+                    mh.KabetyoData(PickedCadRow - 1, jj) = 0
                 Next jj
             End If
-            imv = 0
-            tlq()
+            PickedCadRow = 0
+            PackMensekiLineTables()
             mh.TansenSakujoChk = True
         Else
             System.Console.Beep()
@@ -212,13 +212,13 @@ lbl_wfbunkatu_kakari_end:
     ''' Selects the partition line under the click. It marks the line, keeps its type in inn(4) and
     ''' stores its ends.
     ''' </summary>
-    Private Sub tlf()
+    Private Sub SelectBunkatuLine()
         If mh.BunkatuCount = 0 Then Exit Sub
         GamenSaihyoji()
-        ' tlg reads HasiraHutanChk before tls resets it, so clearing the marks depends on the
+        ' ClearBunkatuMarks reads HasiraHutanChk before HitTestBunkatuLine resets it, so clearing the marks depends on the
         ' previous pick.
-        tlg()
-        tls()
+        ClearBunkatuMarks()
+        HitTestBunkatuLine()
         If mh.WWorkLine = 0 Then
             mh.SentakuZumiChk = False
             System.Console.Beep()
@@ -226,7 +226,7 @@ lbl_wfbunkatu_kakari_end:
         End If
 
         mh.SentakuZumiChk = True
-        ' tls sets HasiraHutanChk to 1 on every hit.
+        ' HitTestBunkatuLine sets HasiraHutanChk to 1 on every hit.
         If mh.HasiraHutanChk = 1 Then
             mh.BunkatuData(mh.WWorkLine - 1, 9) = 5
             inn(4) = mh.BunkatuData(mh.WWorkLine - 1, 7)
@@ -269,7 +269,7 @@ lbl_wfbunkatu_kakari_end:
 
     End Sub
 
-    Private Sub tlg()
+    Private Sub ClearBunkatuMarks()
         Dim ix As Integer
         Dim reccount As Integer
         Dim tmpstr As String
@@ -289,8 +289,8 @@ lbl_wfbunkatu_kakari_end:
     ''' <summary>
     ''' Deletes the picked partition line, keeping a copy in imz. A miss beeps.
     ''' </summary>
-    Private Sub tlr()
-        tlt()
+    Private Sub DeleteBunkatuLine()
+        FindBunkatuLineByHutanMode()
 
         If mh.WWorkLine > 0 Then
             Dim ix, jx, kx, jj As Integer
@@ -354,7 +354,7 @@ lbl_wfbunkatu_kakari_end:
 ' and setting TansenSakujoChk.
 lbl_sakujo_end:
             mh.WWorkLine = 0
-            tlq()
+            PackMensekiLineTables()
             mh.TansenSakujoChk = True
         Else
             System.Console.Beep()
@@ -364,9 +364,9 @@ lbl_sakujo_end:
 
     ''' <summary>
     ''' Hit test for partition lines. On a hit it sets WWorkLine (1-based) and HasiraHutanChk = 1.
-    ''' For WorkStyle 20 or 124 it also snaps (imq, imr) onto the line.
+    ''' For WorkStyle 20 or 124 it also snaps (ClickX, ClickY) onto the line.
     ''' </summary>
-    Private Sub tls()
+    Private Sub HitTestBunkatuLine()
 
         Dim xx As Double
         Dim yy As Double
@@ -387,8 +387,8 @@ lbl_sakujo_end:
         mh.HasiraHutanChk = 0
         mh.WWorkLine = 0
         kx = 0.000001
-        xx = imq
-        yy = imr
+        xx = ClickX
+        yy = ClickY
 
         ' Clears rows 0 to 1000 and columns 0 to 15, so imz must be at least that large.
         For jj = 0 To 1000
@@ -503,8 +503,8 @@ lbl_sakujo_end:
                             ' Fix truncates toward zero to one decimal. Example: the line
                             ' (0,0)–(100,0) with a click at (50,5) and asx = 10 gives cuts at x =
                             ' 58.66 and 41.34. The click snaps to (50, 0).
-                            imq = Fix((pp(0) + pp(1)) / 2 * 10) / 10
-                            imr = Fix((qq(0) + qq(1)) / 2 * 10) / 10
+                            ClickX = Fix((pp(0) + pp(1)) / 2 * 10) / 10
+                            ClickY = Fix((qq(0) + qq(1)) / 2 * 10) / 10
                             Exit Sub
 
                         End If

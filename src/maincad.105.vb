@@ -8,10 +8,10 @@ Partial Public Class maincad
 #Region "MC壁芯算出(1822)"
 	'----- ADD 2005.07 -----
 	''' <summary>
-	''' Searches the lines of the current floor for one passing near the point (imq, imr), picking
+	''' Searches the lines of the current floor for one passing near the point (ClickX, ClickY), picking
 	''' the lines by the mode in mh.HasiraHutanChk.
 	''' </summary>
-	Private Sub tlt()
+	Private Sub FindBunkatuLineByHutanMode()
 		Dim j2, m, Execpt, EpsilonX, LenA, LenB, LenC, LenD, LenE, LenF, LenG As Double
 		Dim i, j As Integer
 		Dim CenX, CenY, CenZ, CenX1, CenY1, CenZ1, Rad, RadS, checkL, Rad0 As Double
@@ -38,8 +38,8 @@ Partial Public Class maincad
 		Execpt = 0.000001
 
 		'----- ADD 2005.07 -----
-		CenX = imq
-		CenY = imr
+		CenX = ClickX
+		CenY = ClickY
 
 		'----- ADD 2005.11.11 -----
 		If mh.HasiraHutanChk = 1 Then
@@ -75,7 +75,7 @@ Partial Public Class maincad
 				Next
 			End If
 		ElseIf mh.HasiraHutanChk = 3 Then
-			' Mode 3 skips the line search and goes to tiy, unless the work style is 18.
+			' Mode 3 skips the line search and goes to PickClosedShapeByRay, unless the work style is 18.
 			GoTo CHK001
 		End If
 
@@ -184,8 +184,8 @@ Partial Public Class maincad
 							' so their midpoint is the point projected onto the line. Fix
 							' truncates toward zero to one decimal, so 12.37 becomes 12.3 and
 							' -12.37 becomes -12.3.
-							imq = (Fix(((WPX(0) + WPX(1)) / 2) * 10)) / 10
-							imr = (Fix(((WPY(0) + WPY(1)) / 2) * 10)) / 10
+							ClickX = (Fix(((WPX(0) + WPX(1)) / 2) * 10)) / 10
+							ClickY = (Fix(((WPY(0) + WPY(1)) / 2) * 10)) / 10
 							Exit Sub
 						End If
 						Exit Sub
@@ -199,11 +199,11 @@ CHKED:
 CHK001:
 		'----- ADD 2005.12.1 -----
 		If mh.WorkStyle = 18 Then GoTo CHK002
-		tiy()
+		PickClosedShapeByRay()
 CHK002:
 	End Sub
 	'-------------------------
-	Private Sub tlo()
+	Private Sub FindNearestWorkLine()
 		Dim j2, m, Execpt, EpsilonX, LenA, LenB, LenC, LenD, LenE, LenF, LenG As Double
 		Dim i, j As Integer
 		Dim CenX, CenY, CenZ, CenX1, CenY1, CenZ1, Rad, RadS, checkL, Rad0 As Double
@@ -243,8 +243,8 @@ CHK002:
 		Next j
 
 		'----- ADD 2005.07 -----
-		CenX = imq
-		CenY = imr
+		CenX = ClickX
+		CenY = ClickY
 		'----- ADD 2005.11.11 -----
 		If iiu = 1 Or iiu = 4 Or iiu = 7 Then   '04-09-16追加
 			If mh.BunkatuCount > 0 Then '20081006
@@ -382,8 +382,8 @@ CHK002:
 								WPX(i) = PX
 								WPY(i) = PY
 							Next
-							imq = (Fix(((WPX(0) + WPX(1)) / 2) * 10)) / 10
-							imr = (Fix(((WPY(0) + WPY(1)) / 2) * 10)) / 10
+							ClickX = (Fix(((WPX(0) + WPX(1)) / 2) * 10)) / 10
+							ClickY = (Fix(((WPY(0) + WPY(1)) / 2) * 10)) / 10
 							Exit Sub
 						End If
 						Exit Sub
@@ -396,7 +396,7 @@ CHKED:
 		Exit Sub
 	End Sub
 	'------ ADD 2004.06/14 ------
-	Private Sub tlp()
+	Private Sub PickNearestDxfLine()
 		Dim m, Execpt, EpsilonX, LenA, LenB, LenC, LenD, LenE, LenF, LenG As Double
 		Dim W, i, j As Integer
 		Dim CenX, CenY, CenZ, CenX1, CenY1, CenZ1, Rad, RadS As Double
@@ -412,11 +412,11 @@ CHKED:
 		PX = 0 : PY = 0 : PZ = 0
 		ReDim WPX(1), WPY(1), Sup(4)
 
-		imv = 0
+		PickedCadRow = 0
 		Execpt = 0.000001
 
-		CenX = imq
-		CenY = imr
+		CenX = ClickX
+		CenY = ClickY
 
 		Rad = mh.Gosa    'とりあえず確認寸法とする
 
@@ -436,7 +436,7 @@ CHKED:
 				LenG = LenA * LenD + LenB * LenE
 				RadS = Rad ^ 2 * LenC - LenF ^ 2
 
-				' Same distance and bounds test as in tlt, but at one radius, so the first row in
+				' Same distance and bounds test as in FindBunkatuLineByHutanMode, but at one radius, so the first row in
 				' index order wins and not the nearest one.
 				If RadS > Execpt Then
 					If Sup(2) = Sup(4) Then
@@ -467,7 +467,7 @@ CHKED:
 					End If
 
 					'交点が出た場合
-					imv = j
+					PickedCadRow = j
 					Exit For
 
 				End If
@@ -521,7 +521,7 @@ CHKED1:
 					End If
 
 					'交点が出た場合
-					imv = j
+					PickedCadRow = j
 					Exit For
 
 				End If
@@ -575,7 +575,7 @@ CHKED2:
 					End If
 
 					'交点が出た場合
-					imv = j
+					PickedCadRow = j
 					Exit For
 
 				End If

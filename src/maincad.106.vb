@@ -8,7 +8,7 @@ Partial Public Class maincad
     ''' its type 0. The packing step further down drops those rows, so all removals must run before
     ''' it and the quad and triangle renumbering after it.
     ''' </summary>
-    Private Sub tll()
+    Private Sub CompactDrawingTables()
         Dim i, j, k, n, workcount As Integer
         Dim wchar As String
         ' Rows 0 to 1001 and columns 0 to 29 serve both tables: 30 columns for SinData, 16 for
@@ -248,9 +248,9 @@ Partial Public Class maincad
         End If
 
         'CADÃÞ°¼ ¼Ṳ
-        If iow = True Then
-            tdz()
-            tea()
+        If DedupAfterMove = True Then
+            RemoveDuplicateKabe()
+            RemoveDuplicateJunKabe()
         End If
 
         '¸»¼ÏÝ
@@ -580,9 +580,9 @@ Partial Public Class maincad
 
 
         'CAD¼ÏÝ
-        tdg()
+        ClearCollinearJusokuGroups()
         'CADÃÞ°¼ ĶÝÓ
-        tlq()
+        PackMensekiLineTables()
 
 
     End Sub

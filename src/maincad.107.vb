@@ -6,7 +6,7 @@ Partial Public Class maincad
     ''' or display range, then the partition, stair-tread and vent label checks. Each check shows at
     ''' most one warning.
     ''' </summary>
-    Private Sub tlm()
+    Private Sub CheckDrawingExtents()
 
         Dim i As Integer
         Dim k As Object

@@ -7,8 +7,8 @@ Imports Microsoft.Win32
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
-    Private Sub tln()
-        Call tcr()
+    Private Sub RefreshJikugumiView()
+        Call DrawJikugumiView()
     End Sub
 
     Private Sub tlh()
@@ -18,24 +18,24 @@ Partial Public Class maincad
     ''' Chooses the point-marking routine by PointStyle. Any value outside 1 to 6 matches no case,
     ''' so no points are marked.
     ''' </summary>
-    Private Sub tli()
+    Private Sub SnapPointByPointStyle()
         'パージ線
         Select Case ma.mh.PointStyle
             Case 1
-                Call thf()
+                Call SnapToNearestEndPoint()
             Case 2
-                Call tid()
+                Call SnapToNearestCrossPoint()
             Case 3
-                ' tfu snaps Now_X/Now_Y, so the click goes in and comes back through them.
-                Now_X = imq : Now_Y = imr
-                Call tfu()
-                imq = Now_X : imr = Now_Y
+                ' SnapToGridDivision snaps Now_X/Now_Y, so the click goes in and comes back through them.
+                Now_X = ClickX : Now_Y = ClickY
+                Call SnapToGridDivision()
+                ClickX = Now_X : ClickY = Now_Y
             Case 4
-                Call tip()
+                Call SnapToLineMidpoint()
             Case 5
-                Call tiq()
+                Call BeepIfNoLineSelected()
             Case 6
-                Call tir()
+                Call SnapToPerpendicularFoot()
         End Select
     End Sub
 

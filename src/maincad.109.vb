@@ -6,7 +6,7 @@ Partial Public Class maincad
     ''' label. The label is drawn only when KanaHyojiCHK is not 2, the wall passes the length rule
     ''' and WorkSentakuSyile is 1 or 3.
     ''' </summary>
-    Private Sub tlj()
+    Private Sub DrawKabeRecordWithGridPoints()
 
         Dim j As Integer
         Dim K3() As Integer
@@ -49,8 +49,8 @@ Partial Public Class maincad
             Next j
 
             '軸組の通り芯
-            iny.FillRectangle(Brushes.Black, K3(1) - 80, K3(2) - 80, 160, 160)
-            iny.FillRectangle(Brushes.Black, K3(3) - 80, K3(4) - 80, 160, 160)
+            CanvasGraphics.FillRectangle(Brushes.Black, K3(1) - 80, K3(2) - 80, 160, 160)
+            CanvasGraphics.FillRectangle(Brushes.Black, K3(3) - 80, K3(4) - 80, 160, 160)
         End If
 
         ' Mode 2 shows the grid points only, with no label.
@@ -320,7 +320,7 @@ Partial Public Class maincad
 
             ' This flips Y so the text is not drawn mirrored. Every Y below is therefore negated,
             ' and the flip at the end must stay paired with this one.
-            iny.ScaleTransform(1, -1)
+            CanvasGraphics.ScaleTransform(1, -1)
 
             '壁の文字を斜め表示する
             Dim Kabe_KasenKakudoA As Double '壁の傾斜角度A
@@ -328,14 +328,14 @@ Partial Public Class maincad
             Dim ssizeSab As SizeF
 
             ' Measured once with a 3000-wide layout box, and used for centring in every branch.
-            ssizeSab = iny.MeasureString(MojiTmp, MojiFont, 3000, sf)
+            ssizeSab = CanvasGraphics.MeasureString(MojiTmp, MojiFont, 3000, sf)
             '壁の寸法値について
             If mh.CadData(ipj, 12) = 1 Then
                 ' Position 1 centres the text on the wall's midpoint in X, with its bottom 50
                 ' beyond the Y of the second endpoint.
                 seiMojiX = (Val(mh.CadData(ipj, 1)) + Val(mh.CadData(ipj, 3))) / 2 - ssizeSab.Width / 2
                 seiMojiY = -Val(mh.CadData(ipj, 4)) - 50 - ssizeSab.Height
-                iny.DrawString(MojiTmp, MojiFont, Brush1, seiMojiX, seiMojiY)
+                CanvasGraphics.DrawString(MojiTmp, MojiFont, Brush1, seiMojiX, seiMojiY)
             ElseIf mh.CadData(ipj, 12) = 2 Then '裏側で表示
                 ' Position 2 puts the text at the X of the second endpoint and the middle Y. It is
                 ' turned 90 degrees when YkabeMojiHyojiChk is set. Otherwise it ends 50 before
@@ -345,17 +345,17 @@ Partial Public Class maincad
                     seiMojiY = -(Val(mh.CadData(ipj, 2)) + Val(mh.CadData(ipj, 4))) / 2
                     ' The transforms are undone in reverse order, rotation first. Later draws and
                     ' the final flip expect the matrix as it was.
-                    iny.TranslateTransform(seiMojiX, seiMojiY)    'これで原点をずらす
-                    iny.RotateTransform(-90)
-                    iny.DrawString(MojiTmp, MojiFont, Brush1, -ssizeSab.Width / 2, -ssizeSab.Height - 50)
-                    iny.RotateTransform(90) 'もとに戻す。これはする
-                    iny.TranslateTransform(-seiMojiX, -seiMojiY)
+                    CanvasGraphics.TranslateTransform(seiMojiX, seiMojiY)    'これで原点をずらす
+                    CanvasGraphics.RotateTransform(-90)
+                    CanvasGraphics.DrawString(MojiTmp, MojiFont, Brush1, -ssizeSab.Width / 2, -ssizeSab.Height - 50)
+                    CanvasGraphics.RotateTransform(90) 'もとに戻す。これはする
+                    CanvasGraphics.TranslateTransform(-seiMojiX, -seiMojiY)
 
                 Else
-                    ssizeSab = iny.MeasureString(MojiTmp, MojiFont, 3000, sf)
+                    ssizeSab = CanvasGraphics.MeasureString(MojiTmp, MojiFont, 3000, sf)
                     seiMojiX = Int(Val(mh.CadData(ipj, 3)) - 50) - Math.Round(ssizeSab.Width, 0)
                     seiMojiY = -Int((Val(mh.CadData(ipj, 2)) + Val(mh.CadData(ipj, 4))) / 2) - 30 - Math.Round(ssizeSab.Height / 2, 0)
-                    iny.DrawString(MojiTmp, MojiFont, Brush1, seiMojiX, seiMojiY)
+                    CanvasGraphics.DrawString(MojiTmp, MojiFont, Brush1, seiMojiX, seiMojiY)
                 End If
             ElseIf mh.NanameMojiHyojiChk = True Then
                 ' The slope feeds Atan, which keeps the angle within -90 to 90 degrees. A vertical
@@ -374,33 +374,33 @@ Partial Public Class maincad
 
                 seiMojiX = (Val(mh.CadData(ipj, 1)) + Val(mh.CadData(ipj, 3))) / 2
                 seiMojiY = -(Val(mh.CadData(ipj, 2)) + Val(mh.CadData(ipj, 4))) / 2
-                iny.TranslateTransform(seiMojiX, seiMojiY)    'これで原点をずらす
+                CanvasGraphics.TranslateTransform(seiMojiX, seiMojiY)    'これで原点をずらす
                 ' The angle is negated because Y was flipped above.
-                iny.RotateTransform(-Kabe_KasenKakudoA)
-                iny.DrawString(MojiTmp, MojiFont, Brush1, -ssizeSab.Width / 2, -ssizeSab.Height - 50)
-                iny.RotateTransform(Kabe_KasenKakudoA) 'もとに戻す。これはする
-                iny.TranslateTransform(-seiMojiX, -seiMojiY)
+                CanvasGraphics.RotateTransform(-Kabe_KasenKakudoA)
+                CanvasGraphics.DrawString(MojiTmp, MojiFont, Brush1, -ssizeSab.Width / 2, -ssizeSab.Height - 50)
+                CanvasGraphics.RotateTransform(Kabe_KasenKakudoA) 'もとに戻す。これはする
+                CanvasGraphics.TranslateTransform(-seiMojiX, -seiMojiY)
             ElseIf mh.CadData(ipj, 12) = 3 Then
                 ' Position 3 ends the text at the midpoint when y1 < y2, and otherwise starts it
                 ' there.
                 If mh.CadData(ipj, 2) < mh.CadData(ipj, 4) Then
                     seiMojiX = (Val(mh.CadData(ipj, 1)) + Val(mh.CadData(ipj, 3))) / 2 - ssizeSab.Width
                     seiMojiY = -(Val(mh.CadData(ipj, 2)) + Val(mh.CadData(ipj, 4))) / 2 - 30 - ssizeSab.Height
-                    iny.DrawString(MojiTmp, MojiFont, Brush1, seiMojiX, seiMojiY)
+                    CanvasGraphics.DrawString(MojiTmp, MojiFont, Brush1, seiMojiX, seiMojiY)
                 Else
                     seiMojiX = (Val(mh.CadData(ipj, 1)) + Val(mh.CadData(ipj, 3))) / 2
                     seiMojiY = -(Val(mh.CadData(ipj, 2)) + Val(mh.CadData(ipj, 4))) / 2 - 30 - ssizeSab.Height
-                    iny.DrawString(MojiTmp, MojiFont, Brush1, seiMojiX, seiMojiY)
+                    CanvasGraphics.DrawString(MojiTmp, MojiFont, Brush1, seiMojiX, seiMojiY)
                 End If
             ElseIf mh.CadData(ipj, 12) = 4 Then
                 ' Position 4 ends the text 50 before the midpoint, centred in Y and moved by 30.
                 ' Position values outside 1 to 4 draw nothing when slanted text is off.
                 seiMojiX = (Val(mh.CadData(ipj, 1)) + Val(mh.CadData(ipj, 3))) / 2 - 50 - ssizeSab.Width
                 seiMojiY = -(Val(mh.CadData(ipj, 2)) + Val(mh.CadData(ipj, 4))) / 2 - 30 - ssizeSab.Height / 2
-                iny.DrawString(MojiTmp, MojiFont, Brush1, seiMojiX, seiMojiY)
+                CanvasGraphics.DrawString(MojiTmp, MojiFont, Brush1, seiMojiX, seiMojiY)
             End If
 
-            iny.ScaleTransform(1, -1)
+            CanvasGraphics.ScaleTransform(1, -1)
         End If
 
         Finally

@@ -2,7 +2,7 @@ Imports Microsoft.VisualBasic.PowerPacks
 Imports System.Drawing.Printing
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
-    Private ioi As Boolean
+    Private SkipNextToolRedraw As Boolean
     Private ine As Boolean
     Private inr As Integer
     Private iol As Integer
@@ -147,7 +147,7 @@ Partial Public Class maincad
         ' left: move (4) or copy (5) with the pho prompt still showing. It must stay ahead of the
         ' Select.
         If (ma.mh.WorkStyle = 4 Or ma.mh.WorkStyle = 5) And ToolStripStatusLabel1.Text = ma.ml.pho Then
-            tep()
+            CommitCopiedLines()
             Panel属性移動.Visible = False
         End If
         ' These flags and counters are cleared on every switch, so no branch below can rely on the
@@ -200,10 +200,10 @@ InhibitLoop5:
         End If
         ' These run before the Select, after the resets above, while WorkStyle still holds the
         ' previous tool's value.
-        tll()
-        tjc()
-        tje()
-        tji()
+        CompactDrawingTables()
+        ClearSelectionMarks()
+        ClearPointMarks()
+        ClearBeamMarks()
 
         ' Focus moves only once SaisyoChk is set, which the selection branch does. When the DXF
         ' view is shown, it takes focus ahead of the main board.
@@ -451,7 +451,7 @@ InhibitLoop5:
             Case 24
                 'RadioButton移動
                 If RadioButton移動.Checked = False Then Exit Sub
-                ' Move keeps WorkStyle 4, which the check ahead of the Select reads to call tep()
+                ' Move keeps WorkStyle 4, which the check ahead of the Select reads to call CommitCopiedLines()
                 ' when this tool is left with the pho prompt still showing.
                 ma.mh.WorkStyle = 4
                 iro = False
@@ -1368,12 +1368,12 @@ InhibitLoop5:
                 ToolStripStatusLabel3.Text = ma.ml.ksb
 
                 ' In DXF display, the direction tools only pick the axis (JikuHyoji 1 for X, 2 for
-                ' Y) and hand over to tcs(). The Exit Sub skips the redraw.
+                ' Y) and hand over to RedrawRitumenView(). The Exit Sub skips the redraw.
                 If ma.mh.DXF_HyojiChk Then
                     Me.ToolStripStatusLabel1.Text = ma.ml.plh
                     ToolStripStatusLabel2.Text = ma.ml.pli
                     ma.mh.JikuHyoji = 1
-                    tcs()
+                    RedrawRitumenView()
                     Exit Sub
                 End If
 
@@ -1442,7 +1442,7 @@ InhibitLoop5:
                     If LabelＹ座標D.Text = ma.ml.pin() Then LabelＹ座標D.Text = ""
                     Me.ToolStripStatusLabel1.Text = ma.ml.pln
                     ToolStripStatusLabel2.Text = ma.ml.plo
-                    ' This redraws directly without the ioi test, so a pending ioi stays set until
+                    ' This redraws directly without the SkipNextToolRedraw test, so a pending SkipNextToolRedraw stays set until
                     ' a later switch reaches the normal end.
                     inr = 22
                     GamenSaihyoji()
@@ -1500,7 +1500,7 @@ InhibitLoop5:
                     Me.ToolStripStatusLabel1.Text = ma.ml.pls
                     ToolStripStatusLabel2.Text = ma.ml.pli
                     ma.mh.JikuHyoji = 2
-                    tcs()
+                    RedrawRitumenView()
                     Exit Sub
                 End If
                 If ma.mh.WorkSentakuSyile = 5 Then
@@ -1863,8 +1863,8 @@ HasiraFormSkip:
                 Else
                     Me.ToolStripStatusLabel1.Text = ma.ml.pml
                 End If
-                ' tes() takes over, and the Exit Sub skips the redraw.
-                tes()
+                ' OpenZokuseiHensyuForSelection() takes over, and the Exit Sub skips the redraw.
+                OpenZokuseiHensyuForSelection()
                 Exit Sub
             Case 56
                 'RadioButton入接金物
@@ -1907,7 +1907,7 @@ HasiraFormSkip:
                 '"RadioButton特殊A"
                 If RadioButton特殊A.Checked = False Then Exit Sub
                 ' RadioButton特殊A to 特殊T map in order to WorkStyle 40 to 59, the range the
-                ' HyoujiSkip path sends to tfk(). A further special tool needs that range widened.
+                ' HyoujiSkip path sends to ListTokusyuKabeYoso(). A further special tool needs that range widened.
                 ma.mh.WorkStyle = 40
                 If iro = False Then ma.mh.WorkLineCount = ma.mh.LineCount
                 iro = True
@@ -2303,10 +2303,10 @@ HasiraFormSkip:
                 表示座標範囲線表示ToolStripMenuItem.Enabled = False
         End Select
 
-        ' ioi suppresses one redraw and is cleared here, so it affects only the next switch that
+        ' SkipNextToolRedraw suppresses one redraw and is cleared here, so it affects only the next switch that
         ' reaches this point.
-        If ioi Then
-            ioi = False
+        If SkipNextToolRedraw Then
+            SkipNextToolRedraw = False
         Else
             GamenSaihyoji()
         End If
@@ -2318,16 +2318,16 @@ HasiraFormSkip:
 ' Wall-type tools jump here instead of falling out of the Select. This path adds the ListBox8
 ' handling and the flag resets, and sets a fixed prompt.
 HyoujiSkip:
-        ' For the multiplier tools, tfi() runs with Radio軸組工法 checked and tfj() otherwise. Either
+        ' For the multiplier tools, ListJikugumiKabeMemo() runs with Radio軸組工法 checked and ListWakugumiKabeMemo() otherwise. Either
         ' runs only when TutiKABEBairituChk is False and KabeNyuryokujiSiyouChk is set. With
         ' TutiKABEBairituChk set, ListBox8 is emptied and hidden instead.
         If ma.mh.WorkStyle >= 8 And ma.mh.WorkStyle <= 17 Then
             If ma.mh.TutiKABEBairituChk = False Then
                 If ma.mh.KabeNyuryokujiSiyouChk Then
                     If Radio軸組工法.Checked Then
-                        tfi()
+                        ListJikugumiKabeMemo()
                     Else
-                        tfj()
+                        ListWakugumiKabeMemo()
                     End If
                 End If
             Else
@@ -2338,13 +2338,13 @@ HyoujiSkip:
             ListBox8.Items.Clear()
             ListBox8.Visible = False
         ElseIf ma.mh.WorkStyle >= 25 And ma.mh.WorkStyle <= 30 Or ma.mh.WorkStyle = 78 Then
-            tfl()
+            ListSpanBunkatuPositions()
         ElseIf ma.mh.WorkStyle >= 40 And ma.mh.WorkStyle <= 59 Then
-            tfk()
+            ListTokusyuKabeYoso()
         End If
 
-        If ioi Then
-            ioi = False
+        If SkipNextToolRedraw Then
+            SkipNextToolRedraw = False
         Else
             GamenSaihyoji()
         End If

@@ -242,8 +242,8 @@ Sub ImgTypeCAD()
                     R(k) = Int(Val(mh.CadData(j, k)))
                 Next
 
-                iny.FillRectangle(fb2, R(1) - 80, R(2) - 80, 160, 160)
-                iny.FillRectangle(fb2, R(3) - 80, R(4) - 80, 160, 160)
+                CanvasGraphics.FillRectangle(fb2, R(1) - 80, R(2) - 80, 160, 160)
+                CanvasGraphics.FillRectangle(fb2, R(3) - 80, R(4) - 80, 160, 160)
 
             End If
 

@@ -3,8 +3,8 @@ Imports Microsoft.VisualBasic.FileIO
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
-    'TPG()追加 2012/09/12 母屋重心の修正
-    Private Sub tpg()
+    'CalcJusin()追加 2012/09/12 母屋重心の修正
+    Private Sub CalcJusin()
         ' Builds each storey's centre of gravity as moment total divided by area total and stores
         ' it in mh.JusinX/JusinY. Storeys 1 to 3 use indexes 1 to 3, and index 0 is never used. A
         ' lower storey's totals include the sub sums of the storeys above it, so storey 1 carries

@@ -1,7 +1,7 @@
 Partial Public Class maincad
     Inherits Form
 
-    Private Sub tpc()
+    Private Sub CalcSeinoHituyoKabeRyo()
 
         Dim jc As Integer = 0
         Dim jr As Integer = 0
@@ -100,7 +100,7 @@ ErrP:
 
     End Sub
 
-    Private Sub tok()
+    Private Sub CheckToorisinCovered()
 
         Dim ja As Integer = 0
         Dim jb As Integer = 0

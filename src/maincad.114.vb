@@ -2,97 +2,97 @@ Imports System.Drawing.Drawing2D
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
-    Dim iou As String
-    Private Sub tex()
+    Dim JuntaiKabeLabelText As String
+    Private Sub SetJuntaiKabeLabelText()
 
-        iou = ""
+        JuntaiKabeLabelText = ""
 
         ' Chooses the label text from CadData column 10 (1–6 or 54) and column 9 (1–5). Any other
-        ' combination leaves iou empty.
+        ' combination leaves JuntaiKabeLabelText empty.
         If ma.mh.CadData(ipj, 10) = 1 Then
             If ma.mh.CadData(ipj, 9) = 1 Then
-                iou = ma.ml.ouy()
+                JuntaiKabeLabelText = ma.ml.ouy()
             ElseIf ma.mh.CadData(ipj, 9) = 2 Then
-                iou = ma.ml.ouz()
+                JuntaiKabeLabelText = ma.ml.ouz()
             ElseIf ma.mh.CadData(ipj, 9) = 3 Then
-                iou = ma.ml.ova()
+                JuntaiKabeLabelText = ma.ml.ova()
             ElseIf ma.mh.CadData(ipj, 9) = 4 Then
-                iou = ma.ml.ovb()
+                JuntaiKabeLabelText = ma.ml.ovb()
             ElseIf ma.mh.CadData(ipj, 9) = 5 Then
-                iou = ma.ml.ovc()
+                JuntaiKabeLabelText = ma.ml.ovc()
             End If
         ElseIf ma.mh.CadData(ipj, 10) = 2 Then
             If ma.mh.CadData(ipj, 9) = 1 Then
-                iou = ma.ml.ovd()
+                JuntaiKabeLabelText = ma.ml.ovd()
             ElseIf ma.mh.CadData(ipj, 9) = 2 Then
-                iou = ma.ml.ove()
+                JuntaiKabeLabelText = ma.ml.ove()
             ElseIf ma.mh.CadData(ipj, 9) = 3 Then
-                iou = ma.ml.ovf()
+                JuntaiKabeLabelText = ma.ml.ovf()
             ElseIf ma.mh.CadData(ipj, 9) = 4 Then
-                iou = ma.ml.ovg()
+                JuntaiKabeLabelText = ma.ml.ovg()
             ElseIf ma.mh.CadData(ipj, 9) = 5 Then
-                iou = ma.ml.ovh()
+                JuntaiKabeLabelText = ma.ml.ovh()
             End If
         ElseIf ma.mh.CadData(ipj, 10) = 3 Then
             If ma.mh.CadData(ipj, 9) = 1 Then
-                iou = ma.ml.ovi()
+                JuntaiKabeLabelText = ma.ml.ovi()
             ElseIf ma.mh.CadData(ipj, 9) = 2 Then
-                iou = ma.ml.ovj()
+                JuntaiKabeLabelText = ma.ml.ovj()
             ElseIf ma.mh.CadData(ipj, 9) = 3 Then
-                iou = ma.ml.ovk()
+                JuntaiKabeLabelText = ma.ml.ovk()
             ElseIf ma.mh.CadData(ipj, 9) = 4 Then
-                iou = ma.ml.ovl()
+                JuntaiKabeLabelText = ma.ml.ovl()
             ElseIf ma.mh.CadData(ipj, 9) = 5 Then
-                iou = ma.ml.ovm()
+                JuntaiKabeLabelText = ma.ml.ovm()
             End If
 
         ElseIf ma.mh.CadData(ipj, 10) = 4 Then
             If ma.mh.CadData(ipj, 9) = 1 Then
-                iou = ma.ml.ovn()
+                JuntaiKabeLabelText = ma.ml.ovn()
             ElseIf ma.mh.CadData(ipj, 9) = 2 Then
-                iou = ma.ml.ovo()
+                JuntaiKabeLabelText = ma.ml.ovo()
             ElseIf ma.mh.CadData(ipj, 9) = 3 Then
-                iou = ma.ml.ovp()
+                JuntaiKabeLabelText = ma.ml.ovp()
             ElseIf ma.mh.CadData(ipj, 9) = 4 Then
-                iou = ma.ml.ovq()
+                JuntaiKabeLabelText = ma.ml.ovq()
             ElseIf ma.mh.CadData(ipj, 9) = 5 Then
-                iou = ma.ml.ovr()
+                JuntaiKabeLabelText = ma.ml.ovr()
             End If
         ElseIf ma.mh.CadData(ipj, 10) = 5 Then
             If ma.mh.CadData(ipj, 9) = 1 Then
-                iou = ma.ml.ovs()
+                JuntaiKabeLabelText = ma.ml.ovs()
             ElseIf ma.mh.CadData(ipj, 9) = 2 Then
-                iou = ma.ml.ovt()
+                JuntaiKabeLabelText = ma.ml.ovt()
             ElseIf ma.mh.CadData(ipj, 9) = 3 Then
-                iou = ma.ml.trc()
+                JuntaiKabeLabelText = ma.ml.trc()
             ElseIf ma.mh.CadData(ipj, 9) = 4 Then
-                iou = ma.ml.ovu()
+                JuntaiKabeLabelText = ma.ml.ovu()
             ElseIf ma.mh.CadData(ipj, 9) = 5 Then
-                iou = ma.ml.ovv()
+                JuntaiKabeLabelText = ma.ml.ovv()
             End If
         ElseIf ma.mh.CadData(ipj, 10) = 6 Then
             If ma.mh.CadData(ipj, 9) = 1 Then
-                iou = ma.ml.ovw()
+                JuntaiKabeLabelText = ma.ml.ovw()
             ElseIf ma.mh.CadData(ipj, 9) = 2 Then
-                iou = ma.ml.ovx()
+                JuntaiKabeLabelText = ma.ml.ovx()
             ElseIf ma.mh.CadData(ipj, 9) = 3 Then
-                iou = ma.ml.ovy()
+                JuntaiKabeLabelText = ma.ml.ovy()
             ElseIf ma.mh.CadData(ipj, 9) = 4 Then
-                iou = ma.ml.ovz()
+                JuntaiKabeLabelText = ma.ml.ovz()
             ElseIf ma.mh.CadData(ipj, 9) = 5 Then
-                iou = ma.ml.owa()
+                JuntaiKabeLabelText = ma.ml.owa()
             End If
         ElseIf ma.mh.CadData(ipj, 10) = 54 Then
             If ma.mh.CadData(ipj, 9) = 1 Then
-                iou = ma.ml.owb()
+                JuntaiKabeLabelText = ma.ml.owb()
             ElseIf ma.mh.CadData(ipj, 9) = 2 Then
-                iou = ma.ml.owc()
+                JuntaiKabeLabelText = ma.ml.owc()
             ElseIf ma.mh.CadData(ipj, 9) = 3 Then
-                iou = ma.ml.owd()
+                JuntaiKabeLabelText = ma.ml.owd()
             ElseIf ma.mh.CadData(ipj, 9) = 4 Then
-                iou = ma.ml.owe()
+                JuntaiKabeLabelText = ma.ml.owe()
             ElseIf ma.mh.CadData(ipj, 9) = 5 Then
-                iou = ma.ml.owf()
+                JuntaiKabeLabelText = ma.ml.owf()
             End If
         End If
     End Sub
@@ -100,7 +100,7 @@ Partial Public Class maincad
     ''' Computes required wall lengths, then colours the X/Y labels by pass or fail for the current
     ''' storey.
     ''' </summary>
-    Private Sub toz()
+    Private Sub CalcHituyoKabeRyo()
 
         ' With Kaisu 4, neither the required wall lengths nor the label colours are updated.
         If ma.mh.Kaisu = 4 Then Exit Sub
@@ -197,7 +197,7 @@ Partial Public Class maincad
         End If
 
     End Sub
-    Private Sub tox()
+    Private Sub DrawTakakuPolyline()
 
         Dim n As Integer = 0
         Dim kc As Integer = 0
@@ -221,7 +221,7 @@ Partial Public Class maincad
                 i(3) = Int(Val(ma.mh.TakakuX(n + 1)))
                 i(4) = Int(Val(ma.mh.TakakuY(n + 1)))
 
-                iny.DrawLine(Pn, i(1), i(2), i(3), i(4))
+                CanvasGraphics.DrawLine(Pn, i(1), i(2), i(3), i(4))
             Next
         End If
         Pn.Dispose()
@@ -241,11 +241,11 @@ Partial Public Class maincad
         y(0) = Int(inp(0))
         x(1) = Int(ino(1))
         y(1) = Int(inp(1))
-        iny.DrawLine(myPen, x(0), y(0), x(1), y(1))
+        CanvasGraphics.DrawLine(myPen, x(0), y(0), x(1), y(1))
         myPen.Dispose()
 
     End Sub
-    Private Sub tpd()
+    Private Sub DrawSelectedKaku3Room()
 
         Dim n As Integer
         Dim z As Integer = 250
@@ -302,19 +302,19 @@ Partial Public Class maincad
             myPen1 = New Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
             myBrush2.Dispose()
             myBrush2 = New SolidBrush(ColorTranslator.FromOle(RGB(255, 204, 255)))
-            iny.FillPolygon(myBrush2, myPolygon, FillMode.Winding)    ' 塗りつぶす場合
-            iny.DrawPolygon(myPen1, myPolygon)
+            CanvasGraphics.FillPolygon(myBrush2, myPolygon, FillMode.Winding)    ' 塗りつぶす場合
+            CanvasGraphics.DrawPolygon(myPen1, myPolygon)
 
             If 部屋名表示ToolStripMenuItem.Checked = True Then
 
-                ' Room names are hidden when SitumeiHyoji is 1 or when ipi equals ma.ml.kfb().
+                ' Room names are hidden when SitumeiHyoji is 1 or when RoomLabelText equals ma.ml.kfb().
                 If ma.mh.SitumeiHyoji <> 1 Then
-                    If ipi <> ma.ml.kfb() Then
+                    If RoomLabelText <> ma.ml.kfb() Then
 
                         ' Flips the y axis so text draws upright. Because of this flip, the y
                         ' position below is negated. The second ScaleTransform restores the axis,
                         ' so the two calls must stay paired.
-                        iny.ScaleTransform(1, -1)
+                        CanvasGraphics.ScaleTransform(1, -1)
                         myBrush2.Dispose()
                         myBrush2 = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255)))
                         ' The name is placed at the triangle's centroid. For example, (0,0),
@@ -326,8 +326,8 @@ Partial Public Class maincad
                         ' Subtracting half the measured size centres the text on the centroid.
                         sx = X(0) - Math.Round(s1.Width / 2, 0)
                         sy = -Y(0) - Math.Round(s1.Height / 2, 0)
-                        iny.DrawString(ma.mh.Situmei2, myFont, myBrush2, sx, sy)
-                        iny.ScaleTransform(1, -1)
+                        CanvasGraphics.DrawString(ma.mh.Situmei2, myFont, myBrush2, sx, sy)
+                        CanvasGraphics.ScaleTransform(1, -1)
                     End If
                 End If
             End If
@@ -345,28 +345,28 @@ Partial Public Class maincad
                         myBrush2 = New SolidBrush(ColorTranslator.FromOle(RGB(245, 255, 255)))
                     End If
                 End If
-                iny.FillPolygon(myBrush2, myPolygon, FillMode.Winding)    ' 塗りつぶす場合
+                CanvasGraphics.FillPolygon(myBrush2, myPolygon, FillMode.Winding)    ' 塗りつぶす場合
             End If
             myPen1.Dispose()
             myPen1 = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
-            iny.DrawPolygon(myPen1, myPolygon)
+            CanvasGraphics.DrawPolygon(myPen1, myPolygon)
 
             If 部屋名表示ToolStripMenuItem.Checked = True Then
 
                 If ma.mh.SitumeiHyoji <> 1 Then
-                    If ipi <> ma.ml.kfb() Then
+                    If RoomLabelText <> ma.ml.kfb() Then
 
-                        iny.ScaleTransform(1, -1)
+                        CanvasGraphics.ScaleTransform(1, -1)
                         myBrush2.Dispose()
                         myBrush2 = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
                         X(0) = Int((Val(X(0)) + Val(X(1)) + Val(X(2))) / 3)
                         Y(0) = Int((Val(Y(0)) + Val(Y(1)) + Val(Y(2))) / 3)
 
-                        s1 = iny.MeasureString(ma.mh.Situmei2, myFont, 3000, myFormat)    '全体領域を測定
+                        s1 = CanvasGraphics.MeasureString(ma.mh.Situmei2, myFont, 3000, myFormat)    '全体領域を測定
                         sx = X(0) - Math.Round(s1.Width / 2, 0)
                         sy = -Y(0) - Math.Round(s1.Height / 2, 0)
-                        iny.DrawString(ma.mh.Situmei2, myFont, myBrush2, sx, sy)
-                        iny.ScaleTransform(1, -1)
+                        CanvasGraphics.DrawString(ma.mh.Situmei2, myFont, myBrush2, sx, sy)
+                        CanvasGraphics.ScaleTransform(1, -1)
                     End If
                 End If
             End If

@@ -5,7 +5,7 @@ Partial Public Class maincad
     ''' Draws each room quadrilateral of the current storey with optional shading and a centred room
     ''' name.
     ''' </summary>
-    Private Sub tpk()
+    Private Sub DrawKaku4Rooms()
         Dim i, ife, iff, ifg, igy As Integer
         Dim prePt() As Integer
         Dim prePtY() As Integer
@@ -52,7 +52,7 @@ Partial Public Class maincad
                         imh(0, 0) = mh.CadData(ifc, 1)
                         imh(0, 1) = mh.CadData(ifc, 2)
                         ' Marks every row used as a corner by writing columns 7 and 10. This
-                        ' changes CadData as a side effect of drawing, and only tpk does it.
+                        ' changes CadData as a side effect of drawing, and only DrawKaku4Rooms does it.
                         mh.CadData(ifc, 7) = 7
                         mh.CadData(ifc, 10) = 8
                     ElseIf iff = 2 Then
@@ -105,20 +105,20 @@ Partial Public Class maincad
                             Else
                                 b = New SolidBrush(ColorTranslator.FromOle(RGB(245, 255, 255)))
                             End If
-                            iny.FillPolygon(b, pts, Drawing2D.FillMode.Winding)
+                            CanvasGraphics.FillPolygon(b, pts, Drawing2D.FillMode.Winding)
                         End If
-                        iny.DrawPolygon(p, pts)
-                        ipi = mh.CadData(ifc, 5)
+                        CanvasGraphics.DrawPolygon(p, pts)
+                        RoomLabelText = mh.CadData(ifc, 5)
                         ' Overwrites the shared mh.SitumeiHyoji with this room's value on every
                         ' drawn group.
                         mh.SitumeiHyoji = mh.CadData(ifc, 14)
                         If Me.部屋名表示ToolStripMenuItem.Checked = True Then
                             If mh.SitumeiHyoji <> 1 Then
-                                If ipi <> ml.kfb() Then
+                                If RoomLabelText <> ml.kfb() Then
                                     ' Flips the Y axis so the text is not drawn mirrored. The
                                     ' second ScaleTransform(1, -1) below cancels it, so both calls
                                     ' must stay paired or every later drawing is upside down.
-                                    iny.ScaleTransform(1, -1)
+                                    CanvasGraphics.ScaleTransform(1, -1)
                                     b.Dispose()
                                     b = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
                                     ' The label sits at the midpoint of the diagonal from corner 0
@@ -127,14 +127,14 @@ Partial Public Class maincad
                                     prePtY(0) = Int((Val(imh(0, 1)) + Val(imh(2, 1))) / 2)
                                     ' Width 3000 is the layout width given for measuring, so
                                     ' longer names may wrap and be measured taller.
-                                    sz = iny.MeasureString(ipi, ff, 3000, sf)
+                                    sz = CanvasGraphics.MeasureString(RoomLabelText, ff, 3000, sf)
                                     ipx = prePt(0) - Math.Round(sz.Width / 2, 0)
                                     ' Y is negated because the label is placed in the flipped
                                     ' space. Subtracting half the measured size centres the text
                                     ' on the point.
                                     ipy = -(prePtY(0)) - Math.Round(sz.Height / 2, 0)
-                                    iny.DrawString(ipi, ff, b, ipx, ipy)
-                                    iny.ScaleTransform(1, -1)
+                                    CanvasGraphics.DrawString(RoomLabelText, ff, b, ipx, ipy)
+                                    CanvasGraphics.ScaleTransform(1, -1)
                                 End If
                             End If
                         End If
@@ -148,10 +148,10 @@ Partial Public Class maincad
         p.Dispose()
     End Sub
     ''' <summary>
-    ''' Same drawing as tpk for provisional areas, reading imz rows 1 to ina instead of CadData, in
+    ''' Same drawing as DrawKaku4Rooms for provisional areas, reading imz rows 1 to ina instead of CadData, in
     ''' pink. It leaves the row data unchanged.
     ''' </summary>
-    Private Sub tpl()
+    Private Sub DrawItijiKaku4Polygons()
         Dim i, ife, iff, ifg, igy As Integer
         Dim prePt() As Integer
         Dim prePtY() As Integer
@@ -219,23 +219,23 @@ Partial Public Class maincad
                             pts(3) = New Point(prePt(3), prePtY(3))
                             b.Dispose()
                             b = New SolidBrush(ColorTranslator.FromOle(RGB(255, 204, 255)))
-                            iny.FillPolygon(b, pts, Drawing2D.FillMode.Winding)
-                            iny.DrawPolygon(p, pts)
-                            ipi = imz(ifc, 5)
+                            CanvasGraphics.FillPolygon(b, pts, Drawing2D.FillMode.Winding)
+                            CanvasGraphics.DrawPolygon(p, pts)
+                            RoomLabelText = imz(ifc, 5)
                             mh.SitumeiHyoji = imz(ifc, 14)
                             If Me.部屋名表示ToolStripMenuItem.Checked = True Then
                                 If mh.SitumeiHyoji <> 1 Then
-                                    If ipi <> ml.kfb() Then
-                                        iny.ScaleTransform(1, -1)
+                                    If RoomLabelText <> ml.kfb() Then
+                                        CanvasGraphics.ScaleTransform(1, -1)
                                         b.Dispose()
                                         b = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255)))
                                         prePt(0) = Int((Val(imh(0, 0)) + Val(imh(2, 0))) / 2)
                                         prePtY(0) = Int((Val(imh(0, 1)) + Val(imh(2, 1))) / 2)
-                                        sz = iny.MeasureString(ipi, ff, 3000, sf)
+                                        sz = CanvasGraphics.MeasureString(RoomLabelText, ff, 3000, sf)
                                         ipx = prePt(0) - Math.Round(sz.Width / 2, 0)
                                         ipy = -(prePtY(0)) - Math.Round(sz.Height / 2, 0)
-                                        iny.DrawString(ipi, ff, b, ipx, ipy)
-                                        iny.ScaleTransform(1, -1)
+                                        CanvasGraphics.DrawString(RoomLabelText, ff, b, ipx, ipy)
+                                        CanvasGraphics.ScaleTransform(1, -1)
                                     End If
                                 End If
                             End If
@@ -337,14 +337,14 @@ Partial Public Class maincad
                         If Me.床入力時塗床表示ToolStripMenuItem.Checked = True Then
                             b.Dispose()
                             b = New SolidBrush(ColorTranslator.FromOle(RGB(245, 255, 255)))
-                            iny.FillPolygon(b, pts, Drawing2D.FillMode.Winding)
+                            CanvasGraphics.FillPolygon(b, pts, Drawing2D.FillMode.Winding)
                         Else
                             p.Dispose()
                             p = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
                             p.DashStyle = Drawing2D.DashStyle.Dash
                             p.Width = 30
-                            iny.DrawLine(p, prePt(0), prePtY(0), prePt(2), prePtY(2))
-                            iny.DrawLine(p, prePt(1), prePtY(1), prePt(3), prePtY(3))
+                            CanvasGraphics.DrawLine(p, prePt(0), prePtY(0), prePt(2), prePtY(2))
+                            CanvasGraphics.DrawLine(p, prePt(1), prePtY(1), prePt(3), prePtY(3))
 
                         End If
                         ' The solid outline is drawn in both cases, over the fill or the crossing
@@ -353,18 +353,18 @@ Partial Public Class maincad
                         p = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
                         p.DashStyle = Drawing2D.DashStyle.Solid
                         p.Width = 30
-                        iny.DrawPolygon(p, pts)
-                        iny.ScaleTransform(1, -1)
+                        CanvasGraphics.DrawPolygon(p, pts)
+                        CanvasGraphics.ScaleTransform(1, -1)
                         b.Dispose()
                         b = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
                         prePt(0) = Int((Val(imh(0, 0)) + Val(imh(2, 0))) / 2)
                         prePtY(0) = Int((Val(imh(0, 1)) + Val(imh(2, 1))) / 2)
                         mh.Situmei = ml.oux() & mh.Situmei
-                        sz = iny.MeasureString(mh.Situmei, ff, 3000, sf)
+                        sz = CanvasGraphics.MeasureString(mh.Situmei, ff, 3000, sf)
                         ipx = prePt(0) - Math.Round(sz.Width / 2, 0)
                         ipy = -(prePtY(0)) - Math.Round(sz.Height / 2, 0)
-                        iny.DrawString(mh.Situmei, ff, b, ipx, ipy)
-                        iny.ScaleTransform(1, -1)
+                        CanvasGraphics.DrawString(mh.Situmei, ff, b, ipx, ipy)
+                        CanvasGraphics.ScaleTransform(1, -1)
                         Exit For
                     End If
                 End If

@@ -96,7 +96,7 @@ Partial Public Class maincad
                                     If 床入力時塗床表示ToolStripMenuItem.Checked = True Then
                                         inhj.Dispose()
                                         inhj = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(235, 255, 220)))
-                                        iny.FillPolygon(inhj, konap, System.Drawing.Drawing2D.FillMode.Winding)
+                                        CanvasGraphics.FillPolygon(inhj, konap, System.Drawing.Drawing2D.FillMode.Winding)
                                     Else
                                         '寸法補助線
                                         ihhj.Dispose()
@@ -105,8 +105,8 @@ Partial Public Class maincad
                                         ihhj.Width = 30
                                         ' Dashed diagonals join vertices 0 to 2 and 1 to 3; they
                                         ' are drawn only when floor fill is off.
-                                        iny.DrawLine(ihhj, ithj(0), idhj(0), ithj(2), idhj(2))
-                                        iny.DrawLine(ihhj, ithj(1), idhj(1), ithj(3), idhj(3))
+                                        CanvasGraphics.DrawLine(ihhj, ithj(0), idhj(0), ithj(2), idhj(2))
+                                        CanvasGraphics.DrawLine(ihhj, ithj(1), idhj(1), ithj(3), idhj(3))
 
                                     End If
                                     '多角形描画
@@ -114,10 +114,10 @@ Partial Public Class maincad
                                     ihhj = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(4, 124, 32)))
                                     ihhj.DashStyle = Drawing2D.DashStyle.Solid
                                     ihhj.Width = 30
-                                    iny.DrawPolygon(ihhj, konap)
+                                    CanvasGraphics.DrawPolygon(ihhj, konap)
 
                                     '位置名称表示
-                                    iny.ScaleTransform(1, -1)
+                                    CanvasGraphics.ScaleTransform(1, -1)
                                     inhj.Dispose()
                                     inhj = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(4, 124, 32)))
                                     ' The label sits at the midpoint of the diagonal between
@@ -125,11 +125,11 @@ Partial Public Class maincad
                                     ithj(0) = Int((Val(imh(0, 0)) + Val(imh(2, 0))) / 2)
                                     idhj(0) = Int((Val(imh(0, 1)) + Val(imh(2, 1))) / 2)
                                     mh.Situmei = ml.ouw
-                                    sSize = iny.MeasureString(mh.Situmei, iehj, 3000, sSituItem)
+                                    sSize = CanvasGraphics.MeasureString(mh.Situmei, iehj, 3000, sSituItem)
                                     hipo1 = ithj(0) - Math.Round((sSize.Width / 2), 0)
                                     hipo2 = (0 - idhj(0)) - Math.Round((sSize.Height / 2), 0)
-                                    iny.DrawString(mh.Situmei, iehj, inhj, hipo1, hipo2)
-                                    iny.ScaleTransform(1, -1)
+                                    CanvasGraphics.DrawString(mh.Situmei, iehj, inhj, hipo1, hipo2)
+                                    CanvasGraphics.ScaleTransform(1, -1)
                                     ' Only the inner loop ends once four vertices are found, so
                                     ' later rows with the same index are ignored; a quad with
                                     ' fewer than four rows is never drawn.
@@ -239,11 +239,11 @@ Partial Public Class maincad
                                     inhm = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(245, 255, 245)))
                                 End If
                                 '   白地
-                                iny.FillPolygon(inhm, konap, System.Drawing.Drawing2D.FillMode.Winding)
+                                CanvasGraphics.FillPolygon(inhm, konap, System.Drawing.Drawing2D.FillMode.Winding)
                             End If
 
                             '多角形描画
-                            iny.DrawPolygon(ihhm, konap)
+                            CanvasGraphics.DrawPolygon(ihhm, konap)
 
                             ' Only areas whose column 5 is 1 get a label.
                             If mh.CadData(imhm, 5) <> 1 Then
@@ -251,17 +251,17 @@ Partial Public Class maincad
                             Else
 
                                 '位置名称表示　寸法補助線の中間点にNo表示
-                                iny.ScaleTransform(1, -1)
+                                CanvasGraphics.ScaleTransform(1, -1)
                                 inhm.Dispose()
                                 inhm = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                                 ithm(0) = Int((Val(ios(0)) + Val(ios(2))) / 2)
                                 idhm(0) = Int((Val(iot(0)) + Val(iot(2))) / 2)
                                 mh.Situmei = ml.ҹ
-                                sSize = iny.MeasureString(mh.Situmei, iehm, 3000, sSituItem)
+                                sSize = CanvasGraphics.MeasureString(mh.Situmei, iehm, 3000, sSituItem)
                                 hipo1 = ithm(0) - Math.Round((sSize.Width / 2), 0)
                                 hipo2 = (0 - idhm(0)) - Math.Round((sSize.Height / 2), 0)
-                                iny.DrawString(mh.Situmei, iehm, inhm, hipo1, hipo2)
-                                iny.ScaleTransform(1, -1)
+                                CanvasGraphics.DrawString(mh.Situmei, iehm, inhm, hipo1, hipo2)
+                                CanvasGraphics.ScaleTransform(1, -1)
                             End If
                             ' This leaves the row scan for this area, so only the first four
                             ' matching rows count.
@@ -277,7 +277,7 @@ Partial Public Class maincad
         ihhm.Dispose()
         inhm.Dispose()
     End Sub
-    Private Sub thn()
+    Private Sub CreateOffsetLine()
         Dim wsgn As Double
         Dim wsla As Double
         Dim wslb As Double
@@ -299,8 +299,8 @@ Partial Public Class maincad
         gs1 = 0.000001
         gs2 = 0
 
-        gs1 = imq
-        gs2 = imr
+        gs1 = ClickX
+        gs2 = ClickY
 
         ' 指示線データ代入
         If mh.WorkSentakuSyile = 20 Then
@@ -313,10 +313,10 @@ Partial Public Class maincad
                 'インサートの時
             End If
         Else
-            gs0x1 = mh.CadData(imv, 1)
-            gs0y1 = mh.CadData(imv, 2)
-            gs0x2 = mh.CadData(imv, 3)
-            gs0y2 = mh.CadData(imv, 4)
+            gs0x1 = mh.CadData(PickedCadRow, 1)
+            gs0y1 = mh.CadData(PickedCadRow, 2)
+            gs0x2 = mh.CadData(PickedCadRow, 3)
+            gs0y2 = mh.CadData(PickedCadRow, 4)
         End If
 
         gp0 = gs0x2 - gs0x1
@@ -352,18 +352,18 @@ Partial Public Class maincad
         mh.wyy2 = gs0y2 + wsaa * gp0 * wscx
     End Sub
 
-    Private Sub thr()
-        tli()
+    Private Sub AddToorisinAtClick()
+        SnapPointByPointStyle()
         mh.SinCount = mh.SinCount + 1
 
-        ' WorkStyle 22 adds a vertical grid line (type 1) at x = imq, and 21 adds a horizontal one
-        ' (type 2) at y = imr; each spans -100000 to 100000 along its length, and column 9 holds
+        ' WorkStyle 22 adds a vertical grid line (type 1) at x = ClickX, and 21 adds a horizontal one
+        ' (type 2) at y = ClickY; each spans -100000 to 100000 along its length, and column 9 holds
         ' its own X or Y count.
         If mh.WorkStyle = 22 Then
             mh.XSinCount = mh.XSinCount + 1
             mh.SinData(mh.SinCount, 0) = 1
-            mh.SinData(mh.SinCount, 1) = imq
-            mh.SinData(mh.SinCount, 3) = imq
+            mh.SinData(mh.SinCount, 1) = ClickX
+            mh.SinData(mh.SinCount, 3) = ClickX
             mh.SinData(mh.SinCount, 2) = -100000
             mh.SinData(mh.SinCount, 4) = 100000
             mh.SinData(mh.SinCount, 9) = mh.XSinCount
@@ -372,8 +372,8 @@ Partial Public Class maincad
             mh.SinData(mh.SinCount, 0) = 2
             mh.SinData(mh.SinCount, 1) = -100000
             mh.SinData(mh.SinCount, 3) = 100000
-            mh.SinData(mh.SinCount, 2) = imr
-            mh.SinData(mh.SinCount, 4) = imr
+            mh.SinData(mh.SinCount, 2) = ClickY
+            mh.SinData(mh.SinCount, 4) = ClickY
             mh.SinData(mh.SinCount, 9) = mh.YSinCount
         End If
         ' The rest of the columns are reset so nothing from earlier use of this slot survives;
@@ -416,7 +416,7 @@ Partial Public Class maincad
         ToolStrip戻る.Enabled = True
         戻るToolStripMenuItem.Enabled = True
 
-        teb()
+        RenumberSinLines()
         GamenSaihyoji()
     End Sub
 

@@ -1,15 +1,15 @@
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
-    Private iof As Integer
+    Private BoardPlanHeight As Integer
     ''' <summary>
     ''' Draws every grid line with its axis label, then redraws the line being edited on top in
-    ''' magenta. iny must be the canvas Graphics, whose Y axis points up.
+    ''' magenta. CanvasGraphics must be the canvas Graphics, whose Y axis points up.
     ''' </summary>
-    Private Sub ths()
+    Private Sub DrawToorisinAndEditedLine()
         '標高（寸法入）
 
-        Call tcb()
+        Call CheckNiniJikumeiSet()
 
         Dim MemoriX(4) As Integer    '工事席寸法確定後のメモリ位置
         Dim MyFont As System.Drawing.Font  '  フォントオブジェクトをdimで定義
@@ -52,18 +52,18 @@ Partial Public Class maincad
         '選択寸法算定
         XY_CODE = Int(Me.main_bord.Width / ma.mh.scaleFactor)
 
-        ' At this point XY_CODE holds the visible width in drawing units and iof the height.
+        ' At this point XY_CODE holds the visible width in drawing units and BoardPlanHeight the height.
         ' XY_CODE is reused for label text in the loop.
-        iof = Int(Me.main_bord.Height / ma.mh.scaleFactor)
+        BoardPlanHeight = Int(Me.main_bord.Height / ma.mh.scaleFactor)
         ' Visible left and right bounds, shifted by GentenX as a fraction of the view width. A
         ' width of 10000 units with GentenX 0 gives -5000 to 5000. Top and bottom add GentenY, so
         ' its sign is opposite to X.
         logl = Int(-XY_CODE / 2 - XY_CODE * ma.mh.GentenX)
 
         logr = Int(XY_CODE / 2 - XY_CODE * ma.mh.GentenX)
-        logt = Int(iof / 2 + iof * ma.mh.GentenY)
+        logt = Int(BoardPlanHeight / 2 + BoardPlanHeight * ma.mh.GentenY)
 
-        logb = Int(-iof / 2 + iof * ma.mh.GentenY)
+        logb = Int(-BoardPlanHeight / 2 + BoardPlanHeight * ma.mh.GentenY)
 
 
         '体寸法の表示切り替えを行うか判別
@@ -117,7 +117,7 @@ Partial Public Class maincad
             If ma.mh.SinData(LineNumber, 0) = 1 Then
                 MemoriX(1) = Val(ma.mh.SinData(LineNumber, 1))
                 ' Starts 910 units above the bottom edge, leaving the strip where the label goes.
-                iny.DrawLine(myPen, MemoriX(1), logb + 910, MemoriX(1), logt)
+                CanvasGraphics.DrawLine(myPen, MemoriX(1), logb + 910, MemoriX(1), logt)
 
                 '寸法設定分岐 20110206 
 
@@ -154,20 +154,20 @@ Partial Public Class maincad
                 ' Flips Y so text is not mirrored on the Y-up canvas, so Y positions are negated
                 ' while flipped. The second flip below must follow, or later drawing stays
                 ' mirrored.
-                iny.ScaleTransform(1, -1)
-                drawSize = iny.MeasureString(XY_CODE, MyFont, 4000, sf)
+                CanvasGraphics.ScaleTransform(1, -1)
+                drawSize = CanvasGraphics.MeasureString(XY_CODE, MyFont, 4000, sf)
                 ' The label is centred on the line, with its bottom 200 units above the bottom
                 ' edge.
                 pointX = Int(Val(ma.mh.SinData(LineNumber, 1))) - Math.Round(drawSize.Width / 2, 0)
                 pointY = -logb - Math.Round(drawSize.Height, 0) - 200
-                iny.DrawString(XY_CODE, MyFont, drawBrush, pointX, pointY)
-                iny.ScaleTransform(1, -1)
+                CanvasGraphics.DrawString(XY_CODE, MyFont, drawBrush, pointX, pointY)
+                CanvasGraphics.ScaleTransform(1, -1)
 
             ElseIf ma.mh.SinData(LineNumber, 0) = 2 Then
                 MemoriX(2) = Val(ma.mh.SinData(LineNumber, 2))
 
                 ' Starts 910 units right of the left edge, clear of the labels at logl + 100.
-                iny.DrawLine(myPen, logl + 910, MemoriX(2), logr, MemoriX(2))
+                CanvasGraphics.DrawLine(myPen, logl + 910, MemoriX(2), logr, MemoriX(2))
 
                 '寸法設定分岐 20110206
                 If 任意軸名ToolStripMenuItem.Checked = True Then
@@ -195,13 +195,13 @@ Partial Public Class maincad
                 End If
 
 
-                iny.ScaleTransform(1, -1)
-                drawSize = iny.MeasureString(XY_CODE, MyFont, 4000, sf)
+                CanvasGraphics.ScaleTransform(1, -1)
+                drawSize = CanvasGraphics.MeasureString(XY_CODE, MyFont, 4000, sf)
                 pointX = logl + 100
                 ' The label is vertically centred on the line, 100 units in from the left edge.
                 pointY = -Int(Val(ma.mh.SinData(LineNumber, 2))) - Math.Round(drawSize.Height / 2, 0)
-                iny.DrawString(XY_CODE, MyFont, drawBrush, pointX, pointY)
-                iny.ScaleTransform(1, -1)
+                CanvasGraphics.DrawString(XY_CODE, MyFont, drawBrush, pointX, pointY)
+                CanvasGraphics.ScaleTransform(1, -1)
             End If
 
         Next
@@ -220,7 +220,7 @@ Partial Public Class maincad
 
             If ma.mh.SinData(ma.mh.SinWorkLine, 0) = 1 Then
                 MemoriX(1) = Val(ma.mh.SinData(ma.mh.SinWorkLine, 1))
-                iny.DrawLine(myPen, MemoriX(1), logb + 910, MemoriX(1), logt)
+                CanvasGraphics.DrawLine(myPen, MemoriX(1), logb + 910, MemoriX(1), logt)
 
                 '寸法設定分岐 20110206
 
@@ -248,16 +248,16 @@ Partial Public Class maincad
                 End If
 
 
-                iny.ScaleTransform(1, -1)
-                drawSize = iny.MeasureString(XY_CODE, MyFont, 4000, sf)
+                CanvasGraphics.ScaleTransform(1, -1)
+                drawSize = CanvasGraphics.MeasureString(XY_CODE, MyFont, 4000, sf)
                 pointX = Int(Val(ma.mh.SinData(ma.mh.SinWorkLine, 1))) - Math.Round(drawSize.Width / 2, 0)
                 pointY = -logb - Math.Round(drawSize.Height, 0) - 200
-                iny.DrawString(XY_CODE, MyFont, drawBrush, pointX, pointY)
-                iny.ScaleTransform(1, -1)
+                CanvasGraphics.DrawString(XY_CODE, MyFont, drawBrush, pointX, pointY)
+                CanvasGraphics.ScaleTransform(1, -1)
 
             ElseIf ma.mh.SinData(ma.mh.SinWorkLine, 0) = 2 Then
                 MemoriX(2) = Val(ma.mh.SinData(ma.mh.SinWorkLine, 2))
-                iny.DrawLine(myPen, logl + 910, MemoriX(2), logr, MemoriX(2))
+                CanvasGraphics.DrawLine(myPen, logl + 910, MemoriX(2), logr, MemoriX(2))
 
                 '寸法設定分岐 20110206
                 If 任意軸名ToolStripMenuItem.Checked = True Then
@@ -284,12 +284,12 @@ Partial Public Class maincad
                 End If
 
 
-                iny.ScaleTransform(1, -1)
-                drawSize = iny.MeasureString(XY_CODE, MyFont, 4000, sf)
+                CanvasGraphics.ScaleTransform(1, -1)
+                drawSize = CanvasGraphics.MeasureString(XY_CODE, MyFont, 4000, sf)
                 pointX = logl + 100
                 pointY = -Int(Val(ma.mh.SinData(ma.mh.SinWorkLine, 2))) - Math.Round(drawSize.Height / 2, 0)
-                iny.DrawString(XY_CODE, MyFont, drawBrush, pointX, pointY)
-                iny.ScaleTransform(1, -1)
+                CanvasGraphics.DrawString(XY_CODE, MyFont, drawBrush, pointX, pointY)
+                CanvasGraphics.ScaleTransform(1, -1)
             End If
 
         End If
@@ -303,14 +303,14 @@ Partial Public Class maincad
     End Sub
 
     ''' <summary>
-    ''' Draws the axis labels alone, with the same sizing, bounds, colour and naming rules as ths
+    ''' Draws the axis labels alone, with the same sizing, bounds, colour and naming rules as DrawToorisinAndEditedLine
     ''' but no lines.
     ''' </summary>
     Private Sub tht()
         '体名
 
 
-        Call tcb()
+        Call CheckNiniJikumeiSet()
 
         Dim MyFont As System.Drawing.Font  '  フォントオブジェクトをdimで定義
         Dim logt, logb As Integer
@@ -344,13 +344,13 @@ Partial Public Class maincad
 
         '選択寸法算定
         XY_CODE = Int(Me.main_bord.Width / ma.mh.scaleFactor)
-        iof = Int(Me.main_bord.Height / ma.mh.scaleFactor)
+        BoardPlanHeight = Int(Me.main_bord.Height / ma.mh.scaleFactor)
         logl = Int(-XY_CODE / 2 - XY_CODE * ma.mh.GentenX)
 
         logr = Int(XY_CODE / 2 - XY_CODE * ma.mh.GentenX)
-        logt = Int(iof / 2 + iof * ma.mh.GentenY)
+        logt = Int(BoardPlanHeight / 2 + BoardPlanHeight * ma.mh.GentenY)
 
-        logb = Int(-iof / 2 + iof * ma.mh.GentenY)
+        logb = Int(-BoardPlanHeight / 2 + BoardPlanHeight * ma.mh.GentenY)
 
 
         '体寸法の表示切り替えを行うか判別
@@ -411,9 +411,9 @@ Partial Public Class maincad
                     XY_CODE = ma.mh.JikuNameHen
                 End If
 
-                iny.ScaleTransform(1, -1)
+                CanvasGraphics.ScaleTransform(1, -1)
 
-                drawSize = iny.MeasureString(XY_CODE, MyFont, 4000, sf)
+                drawSize = CanvasGraphics.MeasureString(XY_CODE, MyFont, 4000, sf)
 
 
                 pX = Int(Val(ma.mh.SinData(LineNumber, 1))) - Math.Round(drawSize.Width / 2, 0)
@@ -422,10 +422,10 @@ Partial Public Class maincad
 
 
 
-                iny.DrawString(XY_CODE, MyFont, drawBrush, pX, pY)
+                CanvasGraphics.DrawString(XY_CODE, MyFont, drawBrush, pX, pY)
 
 
-                iny.ScaleTransform(1, -1)
+                CanvasGraphics.ScaleTransform(1, -1)
             ElseIf ma.mh.SinData(LineNumber, 0) = 2 Then
 
                 '寸法設定分岐 20110206
@@ -449,19 +449,19 @@ Partial Public Class maincad
                     XY_CODE = ma.mh.JikuNameHen
                 End If
 
-                iny.ScaleTransform(1, -1)
+                CanvasGraphics.ScaleTransform(1, -1)
 
-                drawSize = iny.MeasureString(XY_CODE, MyFont, 4000, sf)
+                drawSize = CanvasGraphics.MeasureString(XY_CODE, MyFont, 4000, sf)
 
                 pX = logl + 100
 
                 pY = -Int(Val(ma.mh.SinData(LineNumber, 2))) - Math.Round(drawSize.Height / 2, 0)
 
 
-                iny.DrawString(XY_CODE, MyFont, drawBrush, pX, pY)
+                CanvasGraphics.DrawString(XY_CODE, MyFont, drawBrush, pX, pY)
 
 
-                iny.ScaleTransform(1, -1)
+                CanvasGraphics.ScaleTransform(1, -1)
             End If
 
 

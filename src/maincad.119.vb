@@ -12,9 +12,9 @@ Partial Public Class maincad
     Private Sub thu()
 
 
-        ' tcb may clear 任意軸名ToolStripMenuItem before any label is chosen, so it has to run before
+        ' CheckNiniJikumeiSet may clear 任意軸名ToolStripMenuItem before any label is chosen, so it has to run before
         ' the loop.
-        Call tcb()
+        Call CheckNiniJikumeiSet()
 
         'スケールファクターをもとにフォントサイズを決定する
 
@@ -49,17 +49,17 @@ Partial Public Class maincad
             ' subname briefly holds the visible width in drawing units as text, and CDbl reads it
             ' back below. For example, Width 800 at scale 0.1 gives "8000".
             subname = Int(main_bord.Width / ma.mh.scaleFactor)
-            iof = Int(main_bord.Height / ma.mh.scaleFactor)
+            BoardPlanHeight = Int(main_bord.Height / ma.mh.scaleFactor)
             Dim leftX As Integer
             Dim rightX As Integer
             ' The visible span is centred on the origin and shifted by GentenX widths. With width
             ' 8000 and GentenX 0, leftX is -4000 and rightX is 4000.
             leftX = Int(-CDbl(subname) / 2 - CDbl(subname) * ma.mh.GentenX)
             rightX = Int(CDbl(subname) / 2 - CDbl(subname) * ma.mh.GentenX)
-            ' The height is handled the same way, using iof and GentenY. Height 6000 with GentenY
+            ' The height is handled the same way, using BoardPlanHeight and GentenY. Height 6000 with GentenY
             ' 0 gives topY 3000 and bottomY -3000.
-            topY = Int(Me.iof / 2 + Me.iof * ma.mh.GentenY)
-            bottomY = Int(-Me.iof / 2 + Me.iof * ma.mh.GentenY)
+            topY = Int(Me.BoardPlanHeight / 2 + Me.BoardPlanHeight * ma.mh.GentenY)
+            bottomY = Int(-Me.BoardPlanHeight / 2 + Me.BoardPlanHeight * ma.mh.GentenY)
 
             ' In the empty branches the edges stay as they are. Otherwise leftX and bottomY move
             ' inward by 45 / scaleFactor, e.g. 900 units at 0.05, so lines and labels start that
@@ -118,7 +118,7 @@ Partial Public Class maincad
                             axisPos(1) = Int(Val(ma.mh.SinData(idx, 1)))
                             ' The line starts 910 units above bottomY, while imz keeps bottomY
                             ' itself as the start.
-                            iny.DrawLine(newPen, axisPos(1), bottomY + 910, axisPos(1), topY)
+                            CanvasGraphics.DrawLine(newPen, axisPos(1), bottomY + 910, axisPos(1), topY)
 
                             ina = ina + 1
                             ' Each stored row holds x1, y1, x2, y2 in columns 1 to 4 and the Kaisu
@@ -127,7 +127,7 @@ Partial Public Class maincad
 
                         ElseIf ma.mh.Kaisu = 2 And ma.mh.SinData(idx, 11) = 1 Then
                             axisPos(1) = Int(Val(ma.mh.SinData(idx, 1)))
-                            iny.DrawLine(newPen, axisPos(1), bottomY + 910, axisPos(1), topY)
+                            CanvasGraphics.DrawLine(newPen, axisPos(1), bottomY + 910, axisPos(1), topY)
 
                             ina = ina + 1
                             imz(ina, 1) = Val(ma.mh.SinData(idx, 1)) : imz(ina, 2) = bottomY : imz(ina, 3) = Val(ma.mh.SinData(idx, 1)) : imz(ina, 4) = topY : imz(ina, 8) = ma.mh.Kaisu
@@ -135,7 +135,7 @@ Partial Public Class maincad
 
                     ElseIf ma.mh.WorkSentakuSyile = 8 And ma.mh.YukaKukakuHoko = 0 Then
                         axisPos(1) = Int(Val(ma.mh.SinData(idx, 1)))
-                        iny.DrawLine(newPen, axisPos(1), bottomY + 910, axisPos(1), topY)
+                        CanvasGraphics.DrawLine(newPen, axisPos(1), bottomY + 910, axisPos(1), topY)
 
                     End If
 
@@ -169,16 +169,16 @@ Partial Public Class maincad
                     ' Flips y so the text comes out upright, which is why the y values below are
                     ' negated. The flip after DrawString undoes it, so the two must stay paired or
                     ' all later drawing is mirrored.
-                    Me.iny.ScaleTransform(1, -1)
+                    Me.CanvasGraphics.ScaleTransform(1, -1)
 
-                    size = iny.MeasureString(subname, labelFont, 4000, sf)
+                    size = CanvasGraphics.MeasureString(subname, labelFont, 4000, sf)
                     ' Centres the label on the line and places it 200 units past bottomY.
                     x = (Int(Val(ma.mh.SinData(idx, 1))) - Math.Round(size.Width / 2, 0))
                     y = -(bottomY)
                     y = y - Math.Round(size.Height, 0) - 200
-                    iny.DrawString(subname, labelFont, newsolidBrush, x, y)
+                    CanvasGraphics.DrawString(subname, labelFont, newsolidBrush, x, y)
 
-                    Me.iny.ScaleTransform(1, -1)
+                    Me.CanvasGraphics.ScaleTransform(1, -1)
 
                     ' This is a second red label, taken from column 5 for Kaisu 1 or column 6 for
                     ' Kaisu 2, placed 500 units past bottomY. A zero there means no second label.
@@ -228,16 +228,16 @@ Partial Public Class maincad
                             GoTo UweSaki
                         End If
 
-                        Me.iny.ScaleTransform(1, -1)
+                        Me.CanvasGraphics.ScaleTransform(1, -1)
                         newsolidBrush.Dispose()
                         newsolidBrush = New System.Drawing.SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
-                        size = iny.MeasureString(subname, labelFont, 4000, sf)
+                        size = CanvasGraphics.MeasureString(subname, labelFont, 4000, sf)
                         x = (Int(Val(ma.mh.SinData(idx, 1))) - Math.Round(size.Width / 2, 0))
                         y = -(bottomY)
                         y = y - Math.Round(size.Height, 0) - 500
-                        iny.DrawString(subname, labelFont, newsolidBrush, x, y)
+                        CanvasGraphics.DrawString(subname, labelFont, newsolidBrush, x, y)
 
-                        Me.iny.ScaleTransform(1, -1)
+                        Me.CanvasGraphics.ScaleTransform(1, -1)
                     End If
 UweSaki:
                 ElseIf ma.mh.SinData(idx, 0) = 2 Then
@@ -263,7 +263,7 @@ UweSaki:
                     If ma.mh.WorkSentakuSyile = 8 And ma.mh.YukaKukakuHoko = 1 Then
                         If ma.mh.Kaisu = 1 And ma.mh.SinData(idx, 10) = 1 Then
                             axisPos(2) = Int(Val(ma.mh.SinData(idx, 2)))
-                            iny.DrawLine(newPen, leftX + 910, axisPos(2), rightX, axisPos(2))
+                            CanvasGraphics.DrawLine(newPen, leftX + 910, axisPos(2), rightX, axisPos(2))
 
                             ina = ina + 1
                             imz(ina, 1) = leftX : imz(ina, 2) = Val(ma.mh.SinData(idx, 2)) : imz(ina, 3) = rightX : imz(ina, 4) = Val(ma.mh.SinData(idx, 2)) : imz(ina, 8) = ma.mh.Kaisu
@@ -271,7 +271,7 @@ UweSaki:
 
                         ElseIf ma.mh.Kaisu = 2 And ma.mh.SinData(idx, 11) = 1 Then
                             axisPos(2) = Int(Val(ma.mh.SinData(idx, 2)))
-                            iny.DrawLine(newPen, leftX + 910, axisPos(2), rightX, axisPos(2))
+                            CanvasGraphics.DrawLine(newPen, leftX + 910, axisPos(2), rightX, axisPos(2))
 
                             ina = ina + 1
                             imz(ina, 1) = leftX : imz(ina, 2) = Val(ma.mh.SinData(idx, 2)) : imz(ina, 3) = rightX : imz(ina, 4) = Val(ma.mh.SinData(idx, 2)) : imz(ina, 8) = ma.mh.Kaisu
@@ -280,7 +280,7 @@ UweSaki:
                         End If
                     ElseIf ma.mh.WorkSentakuSyile = 8 And ma.mh.YukaKukakuHoko = 0 Then
                         axisPos(2) = Int(Val(ma.mh.SinData(idx, 2)))
-                        iny.DrawLine(newPen, leftX + 910, axisPos(2), rightX, axisPos(2))
+                        CanvasGraphics.DrawLine(newPen, leftX + 910, axisPos(2), rightX, axisPos(2))
 
                     End If
 
@@ -309,16 +309,16 @@ UweSaki:
                         End If
                     End If
 
-                    Me.iny.ScaleTransform(1, -1)
+                    Me.CanvasGraphics.ScaleTransform(1, -1)
 
-                    size = iny.MeasureString(subname, labelFont, 4000, sf)
+                    size = CanvasGraphics.MeasureString(subname, labelFont, 4000, sf)
                     ' The label sits 100 units inside leftX, centred vertically on the line. The
                     ' second label sits at leftX + 900.
                     x = (leftX + 100)
                     y = -Int(Val(ma.mh.SinData(idx, 2))) - Math.Round(size.Height / 2, 0)
-                    iny.DrawString(subname, labelFont, newsolidBrush, x, y)
+                    CanvasGraphics.DrawString(subname, labelFont, newsolidBrush, x, y)
 
-                    Me.iny.ScaleTransform(1, -1)
+                    Me.CanvasGraphics.ScaleTransform(1, -1)
 
                     If (ma.mh.SinData(idx, 8)) = ma.mh.Kaisu Or ma.mh.SinData(idx, 8) = 5 Then
                         If ma.mh.Kaisu = 1 And ma.mh.SinData(idx, 5) <> 0 Then
@@ -366,25 +366,25 @@ UweSaki:
                             GoTo UweMatu
                         End If
 
-                        Me.iny.ScaleTransform(1, -1)
+                        Me.CanvasGraphics.ScaleTransform(1, -1)
                         newsolidBrush.Dispose()
                         newsolidBrush = New System.Drawing.SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
-                        size = iny.MeasureString(subname, labelFont, 4000, sf)
+                        size = CanvasGraphics.MeasureString(subname, labelFont, 4000, sf)
                         x = (leftX + 900)
                         y = -Int(Val(ma.mh.SinData(idx, 2))) - Math.Round(size.Height / 2, 0)
-                        iny.DrawString(subname, labelFont, newsolidBrush, x, y)
+                        CanvasGraphics.DrawString(subname, labelFont, newsolidBrush, x, y)
 
-                        Me.iny.ScaleTransform(1, -1)
+                        Me.CanvasGraphics.ScaleTransform(1, -1)
                     End If
 UweMatu:
                 End If
             Next
         End If
 
-        ' tik runs after all lines and labels, whether or not SinCount is zero.
+        ' CollectCrossPoints runs after all lines and labels, whether or not SinCount is zero.
         If ma.mh.PointStyle = 2 Then
 
-            Call tik()
+            Call CollectCrossPoints()
         End If
 
         newPen.Dispose()
@@ -399,7 +399,7 @@ UweMatu:
     ''' It does nothing unless 任意軸名ToolStripMenuItem is checked, and also does nothing when
     ''' WorkSentakuSyile is 2 and WorkStyle is 6.
     ''' </summary>
-    Private Sub tcb()
+    Private Sub CheckNiniJikumeiSet()
         Dim axisName As String
         axisName = ""
         If 任意軸名ToolStripMenuItem.Checked = False Then GoTo TAKA

@@ -29,7 +29,7 @@ Partial Public Class maincad
     ''' first, then the notes for the checked wall specification. Items appear in the order they are
     ''' added.
     ''' </summary>
-    Private Sub tfi()
+    Private Sub ListJikugumiKabeMemo()
 
         '-------------------------------------------------------------------------------
         '　機能：ListBox8に表示する壁量計算メモを作成する　　
@@ -443,7 +443,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Shows the heading plus one framed-wall specification line for the structure type.
     ''' </summary>
-    Private Sub tfj()
+    Private Sub ListWakugumiKabeMemo()
 
         '-------------------------------------------------------------------------------
         '　機能：ListBox8に枠内壁量計算メモを記述する　　
@@ -533,7 +533,7 @@ Partial Public Class maincad
     ''' Lists the multipliers of the exterior wall row chosen by WorkStyle and its element lines,
     ''' then sizes the list to the longest element.
     ''' </summary>
-    Private Sub tfk()
+    Private Sub ListTokusyuKabeYoso()
 
         '-------------------------------------------------------------------------------
         '　機能：ListBox8に外壁伏の計算要素を記述する

@@ -15,7 +15,7 @@ Partial Public Class maincad
     Dim ski As Object
     Dim skj As Object
     Dim skk As Integer
-    Private Sub tcc()
+    Private Sub DeleteToorisinLine()
         Dim dblA As Double
         Dim dblB As Double
         Dim dblC As Double
@@ -226,13 +226,13 @@ Rtn_Normal:
         ' DFSinCount is kept equal to the new count.
         ma.mh.DFSinCount = ma.mh.SinCount
 
-        teb()
+        RenumberSinLines()
 
         GamenSaihyoji()
 Rtn_Normal_Non:
 
     End Sub
-    Private Sub tcd()
+    Private Sub SelectToorisinLine()
         Dim dblA As Double
         Dim dblB As Double
         Dim dblC As Double
@@ -326,7 +326,7 @@ Rtn_Line_Non:
         End If
 
     End Sub
-    Private Sub tce()
+    Private Sub DrawJusokuQuarterLines()
         Dim XY(4) As Integer
         Dim intA, intB, intC, intD, intE As Integer
 
@@ -425,11 +425,11 @@ Rtn_Line_Non:
             Exit Sub
         End If
 
-        ' The count is capped at 200 before tik() runs and before the drawing loops read it.
+        ' The count is capped at 200 before CollectCrossPoints() runs and before the drawing loops read it.
         If ma.mh.JusokuCount > 200 Then
             ma.mh.JusokuCount = 200
         End If
-        tik()
+        CollectCrossPoints()
 
         ''要素寸法線
 
@@ -467,7 +467,7 @@ Rtn_Line_Non:
 
         pn.Dispose()
     End Sub
-    Private Sub tcf()
+    Private Sub DeleteJusokuLineGroup()
         Dim intA As Integer
         Dim intB As Integer
 
@@ -478,17 +478,17 @@ Rtn_Line_Non:
         End If
 
         For intA = 1 To ma.mh.JusokuCount
-            ' tcg is called with skk set to each candidate row. The search stops at the first call
+            ' HitTestJusokuLine is called with skk set to each candidate row. The search stops at the first call
             ' after which skz is nonzero.
             If ske = 21 And ma.mh.JusokuData(intA, 0) = 1 And ma.mh.JusokuData(intA, 8) = ma.mh.Kaisu Then  ' 選択数と同じ値の場合の読み込み
                 skk = intA
-                tcg()
+                HitTestJusokuLine()
                 If skz <> 0 Then
                     Exit For
                 End If
             ElseIf ske = 22 And ma.mh.JusokuData(intA, 0) = 2 And ma.mh.JusokuData(intA, 8) = ma.mh.Kaisu Then
                 skk = intA
-                tcg()
+                HitTestJusokuLine()
                 If skz <> 0 Then
                     Exit For
                 End If
@@ -554,7 +554,7 @@ Rtn_Line_Non:
             LabelＹ座標D.ForeColor = Color.Black
 
             LabelＹ座標D.Text = ma.ml.kfa()
-            tdh()
+            CompactJusokuData()
         End If
 
     End Sub

@@ -7,7 +7,7 @@ Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
     '指定座標が直線の内部分に含まれるかの判定
-    Private Sub tcg()
+    Private Sub HitTestJusokuLine()
         Dim tolerance As Double
         Dim deltaX As Double
         Dim lengthSquared As Double
@@ -24,8 +24,8 @@ Partial Public Class maincad
         endX = 0
         Dim endY As Double = 0
         tolerance = 0.000001
-        pointX = imq
-        Dim pointY As Double = imr
+        pointX = ClickX
+        Dim pointY As Double = ClickY
         allowance = ma.mh.Gosa
         startX = ma.mh.JusokuData(ipk, 1)
         startY = ma.mh.JusokuData(ipk, 2)
@@ -66,8 +66,8 @@ Partial Public Class maincad
                 End If
             End If
 
-            ' Only a hit writes imv; on a miss it keeps its earlier value.
-            imv = ipk
+            ' Only a hit writes PickedCadRow; on a miss it keeps its earlier value.
+            PickedCadRow = ipk
         End If
 
 SS01:

@@ -8,7 +8,7 @@ Partial Public Class maincad
     ''' JusikuKoyaMenseki checks each floor's rooms against that floor's own quarter lines. TA1 and
     ''' TA2 check upper-floor rooms against a lower floor's quarter lines.
     ''' </summary>
-    Private Sub tch()
+    Private Sub CalcJusikuKoyaMenseki()
         Dim i, j, k, tx As Integer
         Dim AVFarea As Single
         AVFarea = 0
@@ -22,7 +22,7 @@ Partial Public Class maincad
                 ma.mh.JusikuKoyaMensekiTA2(i, j) = 0
             Next j
         Next i
-        ' With no groups there is nothing to sum. This exit also skips tcl and the final rounding,
+        ' With no groups there is nothing to sum. This exit also skips CalcJusikuKoyaMensekiTA and the final rounding,
         ' which changes nothing here because every entry is already zero.
         If ma.mh.Kaku4Count = 0 Then
             Exit Sub
@@ -33,15 +33,15 @@ Partial Public Class maincad
             ' Then branch is the skip.
             If ma.mh.MaxWidthX1(tx) = ma.mh.MaxWidthX2(tx) Then
             Else
-                ' ioo and iop sit a quarter of the span in from each end, whichever of MaxWidthX1
-                ' and MaxWidthX2 is smaller. Example: ends 0 and 7280 give ioo = 1820 and iop =
+                ' QuarterLineLow and QuarterLineHigh sit a quarter of the span in from each end, whichever of MaxWidthX1
+                ' and MaxWidthX2 is smaller. Example: ends 0 and 7280 give QuarterLineLow = 1820 and QuarterLineHigh =
                 ' 5460, and swapping the two ends gives the same pair.
                 If ma.mh.MaxWidthX1(tx) < ma.mh.MaxWidthX2(tx) Then
-                    ioo = (ma.mh.MaxWidthX2(tx) - ma.mh.MaxWidthX1(tx)) / 4 + ma.mh.MaxWidthX1(tx)
-                    iop = ma.mh.MaxWidthX2(tx) - (ma.mh.MaxWidthX2(tx) - ma.mh.MaxWidthX1(tx)) / 4
+                    QuarterLineLow = (ma.mh.MaxWidthX2(tx) - ma.mh.MaxWidthX1(tx)) / 4 + ma.mh.MaxWidthX1(tx)
+                    QuarterLineHigh = ma.mh.MaxWidthX2(tx) - (ma.mh.MaxWidthX2(tx) - ma.mh.MaxWidthX1(tx)) / 4
                 Else
-                    ioo = (ma.mh.MaxWidthX1(tx) - ma.mh.MaxWidthX2(tx)) / 4 + ma.mh.MaxWidthX2(tx)
-                    iop = ma.mh.MaxWidthX1(tx) - (ma.mh.MaxWidthX1(tx) - ma.mh.MaxWidthX2(tx)) / 4
+                    QuarterLineLow = (ma.mh.MaxWidthX1(tx) - ma.mh.MaxWidthX2(tx)) / 4 + ma.mh.MaxWidthX2(tx)
+                    QuarterLineHigh = ma.mh.MaxWidthX1(tx) - (ma.mh.MaxWidthX1(tx) - ma.mh.MaxWidthX2(tx)) / 4
                 End If
                 ' Each j is one group number taken from column 9. The whole line table is
                 ' rescanned for every group, so the work is Kaku4Count times LineCount for each
@@ -125,13 +125,13 @@ Partial Public Class maincad
                                     ' nothing; an edge resting exactly on a line still counts as
                                     ' inside. Exit For leaves only the i loop, so scanning moves
                                     ' on to the next group.
-                                    If ioo <= ma.mh.wxx1 And ioo <= ma.mh.wxx2 And iop >= ma.mh.wxx1 And iop >= ma.mh.wxx2 Then
+                                    If QuarterLineLow <= ma.mh.wxx1 And QuarterLineLow <= ma.mh.wxx2 And QuarterLineHigh >= ma.mh.wxx1 And QuarterLineHigh >= ma.mh.wxx2 Then
                                         Exit For
                                     End If
-                                    ' Low zone. A box wholly at or below ioo adds its full area. A
-                                    ' box crossing ioo adds only its part from wxx1 to ioo. A box
-                                    ' wholly above ioo adds nothing to column 0.
-                                    If ioo > ma.mh.wxx1 And ioo >= ma.mh.wxx2 Then
+                                    ' Low zone. A box wholly at or below QuarterLineLow adds its full area. A
+                                    ' box crossing QuarterLineLow adds only its part from wxx1 to QuarterLineLow. A box
+                                    ' wholly above QuarterLineLow adds nothing to column 0.
+                                    If QuarterLineLow > ma.mh.wxx1 And QuarterLineLow >= ma.mh.wxx2 Then
                                         ' The area term is width × depth × (MaxKoyaTakasa / 2.1),
                                         ' divided by 100, truncated with Fix, then divided by
                                         ' 10000, so each room is cut to four decimals before it is
@@ -139,21 +139,21 @@ Partial Public Class maincad
                                         ' 1656200 × 1.4 / 2.1 = 1104133.3. Dividing by 100 gives
                                         ' 11041.3, Fix gives 11041, and the result is 1.1041.
                                         ma.mh.JusikuKoyaMenseki(tx, 0) = ma.mh.JusikuKoyaMenseki(tx, 0) + Fix(Math.Abs(ma.mh.wxx2 - ma.mh.wxx1) * Math.Abs(ma.mh.wyy2 - ma.mh.wyy1) * (ma.mh.MaxKoyaTakasa(tx) / 2.1) / 100) / 10000
-                                    ElseIf ioo > ma.mh.wxx1 And ioo < ma.mh.wxx2 Then
-                                        ' Only the slice left of ioo counts here. Example: with
-                                        ' ioo = 1820, a box from 910 to 2730 counts with a width
+                                    ElseIf QuarterLineLow > ma.mh.wxx1 And QuarterLineLow < ma.mh.wxx2 Then
+                                        ' Only the slice left of QuarterLineLow counts here. Example: with
+                                        ' QuarterLineLow = 1820, a box from 910 to 2730 counts with a width
                                         ' of 910.
-                                        ma.mh.JusikuKoyaMenseki(tx, 0) = ma.mh.JusikuKoyaMenseki(tx, 0) + Fix(Math.Abs(ioo - ma.mh.wxx1) * Math.Abs(ma.mh.wyy2 - ma.mh.wyy1) * (ma.mh.MaxKoyaTakasa(tx) / 2.1) / 100) / 10000
+                                        ma.mh.JusikuKoyaMenseki(tx, 0) = ma.mh.JusikuKoyaMenseki(tx, 0) + Fix(Math.Abs(QuarterLineLow - ma.mh.wxx1) * Math.Abs(ma.mh.wyy2 - ma.mh.wyy1) * (ma.mh.MaxKoyaTakasa(tx) / 2.1) / 100) / 10000
                                     End If
                                     ' High zone, the mirror of the low zone. A box wholly at or
-                                    ' above iop adds its full area, and a box crossing iop adds
-                                    ' its part from iop to wxx2. A box crossing both lines adds a
+                                    ' above QuarterLineHigh adds its full area, and a box crossing QuarterLineHigh adds
+                                    ' its part from QuarterLineHigh to wxx2. A box crossing both lines adds a
                                     ' slice to column 0 and a slice to column 1.
-                                    If iop <= ma.mh.wxx1 And iop < ma.mh.wxx2 Then
+                                    If QuarterLineHigh <= ma.mh.wxx1 And QuarterLineHigh < ma.mh.wxx2 Then
                                         ma.mh.JusikuKoyaMenseki(tx, 1) = ma.mh.JusikuKoyaMenseki(tx, 1) + Fix(Math.Abs(ma.mh.wxx2 - ma.mh.wxx1) * Math.Abs(ma.mh.wyy2 - ma.mh.wyy1) * (ma.mh.MaxKoyaTakasa(tx) / 2.1) / 100) / 10000
-                                    ElseIf iop > ma.mh.wxx1 And iop < ma.mh.wxx2 Then
-                                        ' Only the slice from iop up to wxx2 counts here.
-                                        ma.mh.JusikuKoyaMenseki(tx, 1) = ma.mh.JusikuKoyaMenseki(tx, 1) + Fix(Math.Abs(ma.mh.wxx2 - iop) * Math.Abs(ma.mh.wyy2 - ma.mh.wyy1) * (ma.mh.MaxKoyaTakasa(tx) / 2.1) / 100) / 10000
+                                    ElseIf QuarterLineHigh > ma.mh.wxx1 And QuarterLineHigh < ma.mh.wxx2 Then
+                                        ' Only the slice from QuarterLineHigh up to wxx2 counts here.
+                                        ma.mh.JusikuKoyaMenseki(tx, 1) = ma.mh.JusikuKoyaMenseki(tx, 1) + Fix(Math.Abs(ma.mh.wxx2 - QuarterLineHigh) * Math.Abs(ma.mh.wyy2 - ma.mh.wyy1) * (ma.mh.MaxKoyaTakasa(tx) / 2.1) / 100) / 10000
                                     End If
                                 End If
                             End If
@@ -174,11 +174,11 @@ nextstep1:
             If ma.mh.MaxWidthX1(tx) = ma.mh.MaxWidthX2(tx) Then
             Else
                 If ma.mh.MaxWidthX1(tx) < ma.mh.MaxWidthX2(tx) Then
-                    ioo = (ma.mh.MaxWidthX2(tx) - ma.mh.MaxWidthX1(tx)) / 4 + ma.mh.MaxWidthX1(tx)
-                    iop = ma.mh.MaxWidthX2(tx) - (ma.mh.MaxWidthX2(tx) - ma.mh.MaxWidthX1(tx)) / 4
+                    QuarterLineLow = (ma.mh.MaxWidthX2(tx) - ma.mh.MaxWidthX1(tx)) / 4 + ma.mh.MaxWidthX1(tx)
+                    QuarterLineHigh = ma.mh.MaxWidthX2(tx) - (ma.mh.MaxWidthX2(tx) - ma.mh.MaxWidthX1(tx)) / 4
                 Else
-                    ioo = (ma.mh.MaxWidthX1(tx) - ma.mh.MaxWidthX2(tx)) / 4 + ma.mh.MaxWidthX2(tx)
-                    iop = ma.mh.MaxWidthX1(tx) - (ma.mh.MaxWidthX1(tx) - ma.mh.MaxWidthX2(tx)) / 4
+                    QuarterLineLow = (ma.mh.MaxWidthX1(tx) - ma.mh.MaxWidthX2(tx)) / 4 + ma.mh.MaxWidthX2(tx)
+                    QuarterLineHigh = ma.mh.MaxWidthX1(tx) - (ma.mh.MaxWidthX1(tx) - ma.mh.MaxWidthX2(tx)) / 4
                 End If
                 For j = 1 To ma.mh.Kaku4Count
                     k = 0
@@ -240,20 +240,20 @@ nextstep1:
                                         If ma.mh.CadData(i, 15) = 1 Then
                                             GoTo nextstep2
                                         End If
-                                        If ioo <= ma.mh.wxx1 And ioo <= ma.mh.wxx2 And iop >= ma.mh.wxx1 And iop >= ma.mh.wxx2 Then
+                                        If QuarterLineLow <= ma.mh.wxx1 And QuarterLineLow <= ma.mh.wxx2 And QuarterLineHigh >= ma.mh.wxx1 And QuarterLineHigh >= ma.mh.wxx2 Then
                                             Exit For
                                         End If
-                                        If ioo > ma.mh.wxx1 And ioo >= ma.mh.wxx2 Then
+                                        If QuarterLineLow > ma.mh.wxx1 And QuarterLineLow >= ma.mh.wxx2 Then
                                             ' The height comes from the room's own floor (tx + 1),
                                             ' not from floor tx, whose quarter lines are in use.
                                             ma.mh.JusikuKoyaMensekiTA1(tx + 1, 0) = ma.mh.JusikuKoyaMensekiTA1(tx + 1, 0) + Fix(Math.Abs(ma.mh.wxx2 - ma.mh.wxx1) * Math.Abs(ma.mh.wyy2 - ma.mh.wyy1) * (ma.mh.MaxKoyaTakasa(tx + 1) / 2.1) / 100) / 10000
-                                        ElseIf ioo > ma.mh.wxx1 And ioo < ma.mh.wxx2 Then
-                                            ma.mh.JusikuKoyaMensekiTA1(tx + 1, 0) = ma.mh.JusikuKoyaMensekiTA1(tx + 1, 0) + Fix(Math.Abs(ioo - ma.mh.wxx1) * Math.Abs(ma.mh.wyy2 - ma.mh.wyy1) * (ma.mh.MaxKoyaTakasa(tx + 1) / 2.1) / 100) / 10000
+                                        ElseIf QuarterLineLow > ma.mh.wxx1 And QuarterLineLow < ma.mh.wxx2 Then
+                                            ma.mh.JusikuKoyaMensekiTA1(tx + 1, 0) = ma.mh.JusikuKoyaMensekiTA1(tx + 1, 0) + Fix(Math.Abs(QuarterLineLow - ma.mh.wxx1) * Math.Abs(ma.mh.wyy2 - ma.mh.wyy1) * (ma.mh.MaxKoyaTakasa(tx + 1) / 2.1) / 100) / 10000
                                         End If
-                                        If iop <= ma.mh.wxx1 And iop < ma.mh.wxx2 Then
+                                        If QuarterLineHigh <= ma.mh.wxx1 And QuarterLineHigh < ma.mh.wxx2 Then
                                             ma.mh.JusikuKoyaMensekiTA1(tx + 1, 1) = ma.mh.JusikuKoyaMensekiTA1(tx + 1, 1) + Fix(Math.Abs(ma.mh.wxx2 - ma.mh.wxx1) * Math.Abs(ma.mh.wyy2 - ma.mh.wyy1) * (ma.mh.MaxKoyaTakasa(tx + 1) / 2.1) / 100) / 10000
-                                        ElseIf iop > ma.mh.wxx1 And iop < ma.mh.wxx2 Then
-                                            ma.mh.JusikuKoyaMensekiTA1(tx + 1, 1) = ma.mh.JusikuKoyaMensekiTA1(tx + 1, 1) + Fix(Math.Abs(ma.mh.wxx2 - iop) * Math.Abs(ma.mh.wyy2 - ma.mh.wyy1) * (ma.mh.MaxKoyaTakasa(tx + 1) / 2.1) / 100) / 10000
+                                        ElseIf QuarterLineHigh > ma.mh.wxx1 And QuarterLineHigh < ma.mh.wxx2 Then
+                                            ma.mh.JusikuKoyaMensekiTA1(tx + 1, 1) = ma.mh.JusikuKoyaMensekiTA1(tx + 1, 1) + Fix(Math.Abs(ma.mh.wxx2 - QuarterLineHigh) * Math.Abs(ma.mh.wyy2 - ma.mh.wyy1) * (ma.mh.MaxKoyaTakasa(tx + 1) / 2.1) / 100) / 10000
                                         End If
                                     End If
                                 End If
@@ -311,18 +311,18 @@ nextstep1:
                                         If ma.mh.CadData(i, 15) = 1 Then
                                             GoTo nextstep2
                                         End If
-                                        If ioo <= ma.mh.wxx1 And ioo <= ma.mh.wxx2 And iop >= ma.mh.wxx1 And iop >= ma.mh.wxx2 Then
+                                        If QuarterLineLow <= ma.mh.wxx1 And QuarterLineLow <= ma.mh.wxx2 And QuarterLineHigh >= ma.mh.wxx1 And QuarterLineHigh >= ma.mh.wxx2 Then
                                             Exit For
                                         End If
-                                        If ioo > ma.mh.wxx1 And ioo >= ma.mh.wxx2 Then
+                                        If QuarterLineLow > ma.mh.wxx1 And QuarterLineLow >= ma.mh.wxx2 Then
                                             ma.mh.JusikuKoyaMensekiTA1(tx + 2, 0) = ma.mh.JusikuKoyaMensekiTA1(tx + 2, 0) + Fix(Math.Abs(ma.mh.wxx2 - ma.mh.wxx1) * Math.Abs(ma.mh.wyy2 - ma.mh.wyy1) * (ma.mh.MaxKoyaTakasa(tx + 2) / 2.1) / 100) / 10000
-                                        ElseIf ioo > ma.mh.wxx1 And ioo < ma.mh.wxx2 Then
-                                            ma.mh.JusikuKoyaMensekiTA1(tx + 2, 0) = ma.mh.JusikuKoyaMensekiTA1(tx + 2, 0) + Fix(Math.Abs(ioo - ma.mh.wxx1) * Math.Abs(ma.mh.wyy2 - ma.mh.wyy1) * (ma.mh.MaxKoyaTakasa(tx + 2) / 2.1) / 100) / 10000
+                                        ElseIf QuarterLineLow > ma.mh.wxx1 And QuarterLineLow < ma.mh.wxx2 Then
+                                            ma.mh.JusikuKoyaMensekiTA1(tx + 2, 0) = ma.mh.JusikuKoyaMensekiTA1(tx + 2, 0) + Fix(Math.Abs(QuarterLineLow - ma.mh.wxx1) * Math.Abs(ma.mh.wyy2 - ma.mh.wyy1) * (ma.mh.MaxKoyaTakasa(tx + 2) / 2.1) / 100) / 10000
                                         End If
-                                        If iop <= ma.mh.wxx1 And iop < ma.mh.wxx2 Then
+                                        If QuarterLineHigh <= ma.mh.wxx1 And QuarterLineHigh < ma.mh.wxx2 Then
                                             ma.mh.JusikuKoyaMensekiTA1(tx + 2, 1) = ma.mh.JusikuKoyaMensekiTA1(tx + 2, 1) + Fix(Math.Abs(ma.mh.wxx2 - ma.mh.wxx1) * Math.Abs(ma.mh.wyy2 - ma.mh.wyy1) * (ma.mh.MaxKoyaTakasa(tx + 2) / 2.1) / 100) / 10000
-                                        ElseIf iop > ma.mh.wxx1 And iop < ma.mh.wxx2 Then
-                                            ma.mh.JusikuKoyaMensekiTA1(tx + 2, 1) = ma.mh.JusikuKoyaMensekiTA1(tx + 2, 1) + Fix(Math.Abs(ma.mh.wxx2 - iop) * Math.Abs(ma.mh.wyy2 - ma.mh.wyy1) * (ma.mh.MaxKoyaTakasa(tx + 2) / 2.1) / 100) / 10000
+                                        ElseIf QuarterLineHigh > ma.mh.wxx1 And QuarterLineHigh < ma.mh.wxx2 Then
+                                            ma.mh.JusikuKoyaMensekiTA1(tx + 2, 1) = ma.mh.JusikuKoyaMensekiTA1(tx + 2, 1) + Fix(Math.Abs(ma.mh.wxx2 - QuarterLineHigh) * Math.Abs(ma.mh.wyy2 - ma.mh.wyy1) * (ma.mh.MaxKoyaTakasa(tx + 2) / 2.1) / 100) / 10000
                                         End If
                                     End If
                                 End If
@@ -383,18 +383,18 @@ nextstep1:
                                         If ma.mh.CadData(i, 15) = 1 Then
                                             GoTo nextstep2
                                         End If
-                                        If ioo <= ma.mh.wxx1 And ioo <= ma.mh.wxx2 And iop >= ma.mh.wxx1 And iop >= ma.mh.wxx2 Then
+                                        If QuarterLineLow <= ma.mh.wxx1 And QuarterLineLow <= ma.mh.wxx2 And QuarterLineHigh >= ma.mh.wxx1 And QuarterLineHigh >= ma.mh.wxx2 Then
                                             Exit For
                                         End If
-                                        If ioo > ma.mh.wxx1 And ioo >= ma.mh.wxx2 Then
+                                        If QuarterLineLow > ma.mh.wxx1 And QuarterLineLow >= ma.mh.wxx2 Then
                                             ma.mh.JusikuKoyaMensekiTA2(tx + 1, 0) = ma.mh.JusikuKoyaMensekiTA2(tx + 1, 0) + Fix(Math.Abs(ma.mh.wxx2 - ma.mh.wxx1) * Math.Abs(ma.mh.wyy2 - ma.mh.wyy1) * (ma.mh.MaxKoyaTakasa(tx + 1) / 2.1) / 100) / 10000
-                                        ElseIf ioo > ma.mh.wxx1 And ioo < ma.mh.wxx2 Then
-                                            ma.mh.JusikuKoyaMensekiTA2(tx + 1, 0) = ma.mh.JusikuKoyaMensekiTA2(tx + 1, 0) + Fix(Math.Abs(ioo - ma.mh.wxx1) * Math.Abs(ma.mh.wyy2 - ma.mh.wyy1) * (ma.mh.MaxKoyaTakasa(tx + 1) / 2.1) / 100) / 10000
+                                        ElseIf QuarterLineLow > ma.mh.wxx1 And QuarterLineLow < ma.mh.wxx2 Then
+                                            ma.mh.JusikuKoyaMensekiTA2(tx + 1, 0) = ma.mh.JusikuKoyaMensekiTA2(tx + 1, 0) + Fix(Math.Abs(QuarterLineLow - ma.mh.wxx1) * Math.Abs(ma.mh.wyy2 - ma.mh.wyy1) * (ma.mh.MaxKoyaTakasa(tx + 1) / 2.1) / 100) / 10000
                                         End If
-                                        If iop <= ma.mh.wxx1 And iop < ma.mh.wxx2 Then
+                                        If QuarterLineHigh <= ma.mh.wxx1 And QuarterLineHigh < ma.mh.wxx2 Then
                                             ma.mh.JusikuKoyaMensekiTA2(tx + 1, 1) = ma.mh.JusikuKoyaMensekiTA2(tx + 1, 1) + Fix(Math.Abs(ma.mh.wxx2 - ma.mh.wxx1) * Math.Abs(ma.mh.wyy2 - ma.mh.wyy1) * (ma.mh.MaxKoyaTakasa(tx + 1) / 2.1) / 100) / 10000
-                                        ElseIf iop > ma.mh.wxx1 And iop < ma.mh.wxx2 Then
-                                            ma.mh.JusikuKoyaMensekiTA2(tx + 1, 1) = ma.mh.JusikuKoyaMensekiTA2(tx + 1, 1) + Fix(Math.Abs(ma.mh.wxx2 - iop) * Math.Abs(ma.mh.wyy2 - ma.mh.wyy1) * (ma.mh.MaxKoyaTakasa(tx + 1) / 2.1) / 100) / 10000
+                                        ElseIf QuarterLineHigh > ma.mh.wxx1 And QuarterLineHigh < ma.mh.wxx2 Then
+                                            ma.mh.JusikuKoyaMensekiTA2(tx + 1, 1) = ma.mh.JusikuKoyaMensekiTA2(tx + 1, 1) + Fix(Math.Abs(ma.mh.wxx2 - QuarterLineHigh) * Math.Abs(ma.mh.wyy2 - ma.mh.wyy1) * (ma.mh.MaxKoyaTakasa(tx + 1) / 2.1) / 100) / 10000
                                         End If
                                     End If
                                 End If
@@ -415,12 +415,12 @@ nextstep2:
             Else
                 If ma.mh.MaxWidthY1(tx) < ma.mh.MaxWidthY2(tx) Then
                     ' The same quarter rule is applied to the Y extent. Example: ends 0 and 9100
-                    ' give ioo = 2275 and iop = 6825.
-                    ioo = (ma.mh.MaxWidthY2(tx) - ma.mh.MaxWidthY1(tx)) / 4 + ma.mh.MaxWidthY1(tx)
-                    iop = ma.mh.MaxWidthY2(tx) - (ma.mh.MaxWidthY2(tx) - ma.mh.MaxWidthY1(tx)) / 4
+                    ' give QuarterLineLow = 2275 and QuarterLineHigh = 6825.
+                    QuarterLineLow = (ma.mh.MaxWidthY2(tx) - ma.mh.MaxWidthY1(tx)) / 4 + ma.mh.MaxWidthY1(tx)
+                    QuarterLineHigh = ma.mh.MaxWidthY2(tx) - (ma.mh.MaxWidthY2(tx) - ma.mh.MaxWidthY1(tx)) / 4
                 Else
-                    ioo = (ma.mh.MaxWidthY1(tx) - ma.mh.MaxWidthY2(tx)) / 4 + ma.mh.MaxWidthY2(tx)
-                    iop = ma.mh.MaxWidthY1(tx) - (ma.mh.MaxWidthY1(tx) - ma.mh.MaxWidthY2(tx)) / 4
+                    QuarterLineLow = (ma.mh.MaxWidthY1(tx) - ma.mh.MaxWidthY2(tx)) / 4 + ma.mh.MaxWidthY2(tx)
+                    QuarterLineHigh = ma.mh.MaxWidthY1(tx) - (ma.mh.MaxWidthY1(tx) - ma.mh.MaxWidthY2(tx)) / 4
                 End If
                 For j = 1 To ma.mh.Kaku4Count
                     k = 0
@@ -479,21 +479,21 @@ nextstep2:
                                     End If
                                     ' The middle test uses only the Y edges; the X extent of the
                                     ' box plays no part in this pass.
-                                    If ioo <= ma.mh.wyy1 And ioo <= ma.mh.wyy2 And iop >= ma.mh.wyy1 And iop >= ma.mh.wyy2 Then
+                                    If QuarterLineLow <= ma.mh.wyy1 And QuarterLineLow <= ma.mh.wyy2 And QuarterLineHigh >= ma.mh.wyy1 And QuarterLineHigh >= ma.mh.wyy2 Then
                                         Exit For
                                     End If
-                                    If ioo > ma.mh.wyy1 And ioo >= ma.mh.wyy2 Then
+                                    If QuarterLineLow > ma.mh.wyy1 And QuarterLineLow >= ma.mh.wyy2 Then
                                         ma.mh.JusikuKoyaMenseki(tx, 2) = ma.mh.JusikuKoyaMenseki(tx, 2) + Fix(Math.Abs(ma.mh.wxx2 - ma.mh.wxx1) * Math.Abs(ma.mh.wyy2 - ma.mh.wyy1) * (ma.mh.MaxKoyaTakasa(tx) / 2.1) / 100) / 10000
-                                    ElseIf ioo > ma.mh.wyy1 And ioo < ma.mh.wyy2 Then
-                                        ' Crossing ioo here clips the depth, not the width: the
-                                        ' area is full width × (ioo − wyy1).
-                                        ma.mh.JusikuKoyaMenseki(tx, 2) = ma.mh.JusikuKoyaMenseki(tx, 2) + Fix(Math.Abs(ma.mh.wxx2 - ma.mh.wxx1) * Math.Abs(ioo - ma.mh.wyy1) * (ma.mh.MaxKoyaTakasa(tx) / 2.1) / 100) / 10000
+                                    ElseIf QuarterLineLow > ma.mh.wyy1 And QuarterLineLow < ma.mh.wyy2 Then
+                                        ' Crossing QuarterLineLow here clips the depth, not the width: the
+                                        ' area is full width × (QuarterLineLow − wyy1).
+                                        ma.mh.JusikuKoyaMenseki(tx, 2) = ma.mh.JusikuKoyaMenseki(tx, 2) + Fix(Math.Abs(ma.mh.wxx2 - ma.mh.wxx1) * Math.Abs(QuarterLineLow - ma.mh.wyy1) * (ma.mh.MaxKoyaTakasa(tx) / 2.1) / 100) / 10000
                                     End If
-                                    If iop <= ma.mh.wyy1 And iop < ma.mh.wyy2 Then
+                                    If QuarterLineHigh <= ma.mh.wyy1 And QuarterLineHigh < ma.mh.wyy2 Then
                                         ma.mh.JusikuKoyaMenseki(tx, 3) = ma.mh.JusikuKoyaMenseki(tx, 3) + Fix(Math.Abs(ma.mh.wxx2 - ma.mh.wxx1) * Math.Abs(ma.mh.wyy2 - ma.mh.wyy1) * (ma.mh.MaxKoyaTakasa(tx) / 2.1) / 100) / 10000
-                                    ElseIf iop > ma.mh.wyy1 And iop < ma.mh.wyy2 Then
-                                        ' Only the slice from iop up to wyy2 counts here.
-                                        ma.mh.JusikuKoyaMenseki(tx, 3) = ma.mh.JusikuKoyaMenseki(tx, 3) + Fix(Math.Abs(ma.mh.wxx2 - ma.mh.wxx1) * Math.Abs(ma.mh.wyy2 - iop) * (ma.mh.MaxKoyaTakasa(tx) / 2.1) / 100) / 10000
+                                    ElseIf QuarterLineHigh > ma.mh.wyy1 And QuarterLineHigh < ma.mh.wyy2 Then
+                                        ' Only the slice from QuarterLineHigh up to wyy2 counts here.
+                                        ma.mh.JusikuKoyaMenseki(tx, 3) = ma.mh.JusikuKoyaMenseki(tx, 3) + Fix(Math.Abs(ma.mh.wxx2 - ma.mh.wxx1) * Math.Abs(ma.mh.wyy2 - QuarterLineHigh) * (ma.mh.MaxKoyaTakasa(tx) / 2.1) / 100) / 10000
                                     End If
                                 End If
                             End If
@@ -511,11 +511,11 @@ nextstep3:
             If ma.mh.MaxWidthY1(tx) = ma.mh.MaxWidthY2(tx) Then
             Else
                 If ma.mh.MaxWidthY1(tx) < ma.mh.MaxWidthY2(tx) Then
-                    ioo = (ma.mh.MaxWidthY2(tx) - ma.mh.MaxWidthY1(tx)) / 4 + ma.mh.MaxWidthY1(tx)
-                    iop = ma.mh.MaxWidthY2(tx) - (ma.mh.MaxWidthY2(tx) - ma.mh.MaxWidthY1(tx)) / 4
+                    QuarterLineLow = (ma.mh.MaxWidthY2(tx) - ma.mh.MaxWidthY1(tx)) / 4 + ma.mh.MaxWidthY1(tx)
+                    QuarterLineHigh = ma.mh.MaxWidthY2(tx) - (ma.mh.MaxWidthY2(tx) - ma.mh.MaxWidthY1(tx)) / 4
                 Else
-                    ioo = (ma.mh.MaxWidthY1(tx) - ma.mh.MaxWidthY2(tx)) / 4 + ma.mh.MaxWidthY2(tx)
-                    iop = ma.mh.MaxWidthY1(tx) - (ma.mh.MaxWidthY1(tx) - ma.mh.MaxWidthY2(tx)) / 4
+                    QuarterLineLow = (ma.mh.MaxWidthY1(tx) - ma.mh.MaxWidthY2(tx)) / 4 + ma.mh.MaxWidthY2(tx)
+                    QuarterLineHigh = ma.mh.MaxWidthY1(tx) - (ma.mh.MaxWidthY1(tx) - ma.mh.MaxWidthY2(tx)) / 4
                 End If
                 For j = 1 To ma.mh.Kaku4Count
                     k = 0
@@ -575,18 +575,18 @@ nextstep3:
                                         If ma.mh.CadData(i, 15) = 1 Then
                                             GoTo nextstep4
                                         End If
-                                        If ioo <= ma.mh.wyy1 And ioo <= ma.mh.wyy2 And iop >= ma.mh.wyy1 And iop >= ma.mh.wyy2 Then
+                                        If QuarterLineLow <= ma.mh.wyy1 And QuarterLineLow <= ma.mh.wyy2 And QuarterLineHigh >= ma.mh.wyy1 And QuarterLineHigh >= ma.mh.wyy2 Then
                                             Exit For
                                         End If
-                                        If ioo > ma.mh.wyy1 And ioo >= ma.mh.wyy2 Then
+                                        If QuarterLineLow > ma.mh.wyy1 And QuarterLineLow >= ma.mh.wyy2 Then
                                             ma.mh.JusikuKoyaMensekiTA1(tx + 1, 2) = ma.mh.JusikuKoyaMensekiTA1(tx + 1, 2) + Fix(Math.Abs(ma.mh.wxx2 - ma.mh.wxx1) * Math.Abs(ma.mh.wyy2 - ma.mh.wyy1) * (ma.mh.MaxKoyaTakasa(tx + 1) / 2.1) / 100) / 10000
-                                        ElseIf ioo > ma.mh.wyy1 And ioo < ma.mh.wyy2 Then
-                                            ma.mh.JusikuKoyaMensekiTA1(tx + 1, 2) = ma.mh.JusikuKoyaMensekiTA1(tx + 1, 2) + Fix(Math.Abs(ma.mh.wxx2 - ma.mh.wxx1) * Math.Abs(ioo - ma.mh.wyy1) * (ma.mh.MaxKoyaTakasa(tx + 1) / 2.1) / 100) / 10000
+                                        ElseIf QuarterLineLow > ma.mh.wyy1 And QuarterLineLow < ma.mh.wyy2 Then
+                                            ma.mh.JusikuKoyaMensekiTA1(tx + 1, 2) = ma.mh.JusikuKoyaMensekiTA1(tx + 1, 2) + Fix(Math.Abs(ma.mh.wxx2 - ma.mh.wxx1) * Math.Abs(QuarterLineLow - ma.mh.wyy1) * (ma.mh.MaxKoyaTakasa(tx + 1) / 2.1) / 100) / 10000
                                         End If
-                                        If iop <= ma.mh.wyy1 And iop < ma.mh.wyy2 Then
+                                        If QuarterLineHigh <= ma.mh.wyy1 And QuarterLineHigh < ma.mh.wyy2 Then
                                             ma.mh.JusikuKoyaMensekiTA1(tx + 1, 3) = ma.mh.JusikuKoyaMensekiTA1(tx + 1, 3) + Fix(Math.Abs(ma.mh.wxx2 - ma.mh.wxx1) * Math.Abs(ma.mh.wyy2 - ma.mh.wyy1) * (ma.mh.MaxKoyaTakasa(tx + 1) / 2.1) / 100) / 10000
-                                        ElseIf iop > ma.mh.wyy1 And iop < ma.mh.wyy2 Then
-                                            ma.mh.JusikuKoyaMensekiTA1(tx + 1, 3) = ma.mh.JusikuKoyaMensekiTA1(tx + 1, 3) + Fix(Math.Abs(ma.mh.wxx2 - ma.mh.wxx1) * Math.Abs(ma.mh.wyy2 - iop) * (ma.mh.MaxKoyaTakasa(tx + 1) / 2.1) / 100) / 10000
+                                        ElseIf QuarterLineHigh > ma.mh.wyy1 And QuarterLineHigh < ma.mh.wyy2 Then
+                                            ma.mh.JusikuKoyaMensekiTA1(tx + 1, 3) = ma.mh.JusikuKoyaMensekiTA1(tx + 1, 3) + Fix(Math.Abs(ma.mh.wxx2 - ma.mh.wxx1) * Math.Abs(ma.mh.wyy2 - QuarterLineHigh) * (ma.mh.MaxKoyaTakasa(tx + 1) / 2.1) / 100) / 10000
                                         End If
                                     End If
                                 End If
@@ -644,18 +644,18 @@ nextstep3:
                                         If ma.mh.CadData(i, 15) = 1 Then
                                             GoTo nextstep4
                                         End If
-                                        If ioo <= ma.mh.wyy1 And ioo <= ma.mh.wyy2 And iop >= ma.mh.wyy1 And iop >= ma.mh.wyy2 Then
+                                        If QuarterLineLow <= ma.mh.wyy1 And QuarterLineLow <= ma.mh.wyy2 And QuarterLineHigh >= ma.mh.wyy1 And QuarterLineHigh >= ma.mh.wyy2 Then
                                             Exit For
                                         End If
-                                        If ioo > ma.mh.wyy1 And ioo >= ma.mh.wyy2 Then
+                                        If QuarterLineLow > ma.mh.wyy1 And QuarterLineLow >= ma.mh.wyy2 Then
                                             ma.mh.JusikuKoyaMensekiTA1(tx + 2, 2) = ma.mh.JusikuKoyaMensekiTA1(tx + 2, 2) + Fix(Math.Abs(ma.mh.wxx2 - ma.mh.wxx1) * Math.Abs(ma.mh.wyy2 - ma.mh.wyy1) * (ma.mh.MaxKoyaTakasa(tx + 2) / 2.1) / 100) / 10000
-                                        ElseIf ioo > ma.mh.wyy1 And ioo < ma.mh.wyy2 Then
-                                            ma.mh.JusikuKoyaMensekiTA1(tx + 2, 2) = ma.mh.JusikuKoyaMensekiTA1(tx + 2, 2) + Fix(Math.Abs(ma.mh.wxx2 - ma.mh.wxx1) * Math.Abs(ioo - ma.mh.wyy1) * (ma.mh.MaxKoyaTakasa(tx + 2) / 2.1) / 100) / 10000
+                                        ElseIf QuarterLineLow > ma.mh.wyy1 And QuarterLineLow < ma.mh.wyy2 Then
+                                            ma.mh.JusikuKoyaMensekiTA1(tx + 2, 2) = ma.mh.JusikuKoyaMensekiTA1(tx + 2, 2) + Fix(Math.Abs(ma.mh.wxx2 - ma.mh.wxx1) * Math.Abs(QuarterLineLow - ma.mh.wyy1) * (ma.mh.MaxKoyaTakasa(tx + 2) / 2.1) / 100) / 10000
                                         End If
-                                        If iop <= ma.mh.wyy1 And iop < ma.mh.wyy2 Then
+                                        If QuarterLineHigh <= ma.mh.wyy1 And QuarterLineHigh < ma.mh.wyy2 Then
                                             ma.mh.JusikuKoyaMensekiTA1(tx + 2, 3) = ma.mh.JusikuKoyaMensekiTA1(tx + 2, 3) + Fix(Math.Abs(ma.mh.wxx2 - ma.mh.wxx1) * Math.Abs(ma.mh.wyy2 - ma.mh.wyy1) * (ma.mh.MaxKoyaTakasa(tx + 2) / 2.1) / 100) / 10000
-                                        ElseIf iop > ma.mh.wyy1 And iop < ma.mh.wyy2 Then
-                                            ma.mh.JusikuKoyaMensekiTA1(tx + 2, 3) = ma.mh.JusikuKoyaMensekiTA1(tx + 2, 3) + Fix(Math.Abs(ma.mh.wxx2 - ma.mh.wxx1) * Math.Abs(ma.mh.wyy2 - iop) * (ma.mh.MaxKoyaTakasa(tx + 2) / 2.1) / 100) / 10000
+                                        ElseIf QuarterLineHigh > ma.mh.wyy1 And QuarterLineHigh < ma.mh.wyy2 Then
+                                            ma.mh.JusikuKoyaMensekiTA1(tx + 2, 3) = ma.mh.JusikuKoyaMensekiTA1(tx + 2, 3) + Fix(Math.Abs(ma.mh.wxx2 - ma.mh.wxx1) * Math.Abs(ma.mh.wyy2 - QuarterLineHigh) * (ma.mh.MaxKoyaTakasa(tx + 2) / 2.1) / 100) / 10000
                                         End If
                                     End If
                                 End If
@@ -716,18 +716,18 @@ nextstep3:
                                         If ma.mh.CadData(i, 15) = 1 Then
                                             GoTo nextstep4
                                         End If
-                                        If ioo <= ma.mh.wyy1 And ioo <= ma.mh.wyy2 And iop >= ma.mh.wyy1 And iop >= ma.mh.wyy2 Then
+                                        If QuarterLineLow <= ma.mh.wyy1 And QuarterLineLow <= ma.mh.wyy2 And QuarterLineHigh >= ma.mh.wyy1 And QuarterLineHigh >= ma.mh.wyy2 Then
                                             Exit For
                                         End If
-                                        If ioo > ma.mh.wyy1 And ioo >= ma.mh.wyy2 Then
+                                        If QuarterLineLow > ma.mh.wyy1 And QuarterLineLow >= ma.mh.wyy2 Then
                                             ma.mh.JusikuKoyaMensekiTA2(tx + 1, 2) = ma.mh.JusikuKoyaMensekiTA2(tx + 1, 2) + Fix(Math.Abs(ma.mh.wxx2 - ma.mh.wxx1) * Math.Abs(ma.mh.wyy2 - ma.mh.wyy1) * (ma.mh.MaxKoyaTakasa(tx + 1) / 2.1) / 100) / 10000
-                                        ElseIf ioo > ma.mh.wyy1 And ioo < ma.mh.wyy2 Then
-                                            ma.mh.JusikuKoyaMensekiTA2(tx + 1, 2) = ma.mh.JusikuKoyaMensekiTA2(tx + 1, 2) + Fix(Math.Abs(ma.mh.wxx2 - ma.mh.wxx1) * Math.Abs(ioo - ma.mh.wyy1) * (ma.mh.MaxKoyaTakasa(tx + 1) / 2.1) / 100) / 10000
+                                        ElseIf QuarterLineLow > ma.mh.wyy1 And QuarterLineLow < ma.mh.wyy2 Then
+                                            ma.mh.JusikuKoyaMensekiTA2(tx + 1, 2) = ma.mh.JusikuKoyaMensekiTA2(tx + 1, 2) + Fix(Math.Abs(ma.mh.wxx2 - ma.mh.wxx1) * Math.Abs(QuarterLineLow - ma.mh.wyy1) * (ma.mh.MaxKoyaTakasa(tx + 1) / 2.1) / 100) / 10000
                                         End If
-                                        If iop <= ma.mh.wyy1 And iop < ma.mh.wyy2 Then
+                                        If QuarterLineHigh <= ma.mh.wyy1 And QuarterLineHigh < ma.mh.wyy2 Then
                                             ma.mh.JusikuKoyaMensekiTA2(tx + 1, 3) = ma.mh.JusikuKoyaMensekiTA2(tx + 1, 3) + Fix(Math.Abs(ma.mh.wxx2 - ma.mh.wxx1) * Math.Abs(ma.mh.wyy2 - ma.mh.wyy1) * (ma.mh.MaxKoyaTakasa(tx + 1) / 2.1) / 100) / 10000
-                                        ElseIf iop > ma.mh.wyy1 And iop < ma.mh.wyy2 Then
-                                            ma.mh.JusikuKoyaMensekiTA2(tx + 1, 3) = ma.mh.JusikuKoyaMensekiTA2(tx + 1, 3) + Fix(Math.Abs(ma.mh.wxx2 - ma.mh.wxx1) * Math.Abs(ma.mh.wyy2 - iop) * (ma.mh.MaxKoyaTakasa(tx + 1) / 2.1) / 100) / 10000
+                                        ElseIf QuarterLineHigh > ma.mh.wyy1 And QuarterLineHigh < ma.mh.wyy2 Then
+                                            ma.mh.JusikuKoyaMensekiTA2(tx + 1, 3) = ma.mh.JusikuKoyaMensekiTA2(tx + 1, 3) + Fix(Math.Abs(ma.mh.wxx2 - ma.mh.wxx1) * Math.Abs(ma.mh.wyy2 - QuarterLineHigh) * (ma.mh.MaxKoyaTakasa(tx + 1) / 2.1) / 100) / 10000
                                         End If
                                     End If
                                 End If
@@ -739,11 +739,11 @@ nextstep4:
             End If
         Next tx
         ' End y *******************************************
-        Call tcl()
+        Call CalcJusikuKoyaMensekiTA()
         ' This step rounds every entry up to hundredths, but with a small allowance. Example:
         ' 1.1041 becomes 110.41 + 0.9 = 111.31, which gives 1.11. By contrast, 1.1009 becomes
         ' 110.99, which gives 1.10, so an excess smaller than 0.001 is dropped instead of rounded
-        ' up. Zero stays zero, because Fix(0.9) = 0. The call to tcl comes before this step, while
+        ' up. Zero stays zero, because Fix(0.9) = 0. The call to CalcJusikuKoyaMensekiTA comes before this step, while
         ' the totals still carry four decimals.
         For j = 0 To 3
             For i = 0 To 3
@@ -755,50 +755,50 @@ nextstep4:
     End Sub
 
     ''' <summary>
-    ''' Adds the free-shape attic blocks to the quarter-zone totals that tch fills. tch takes only the
+    ''' Adds the free-shape attic blocks to the quarter-zone totals that CalcJusikuKoyaMenseki fills. CalcJusikuKoyaMenseki takes only the
     ''' blocks with column 11 = 0 and reads each as its bounding box; these are the kind-10 blocks with
     ''' column 11 not 0, whose four corners are drawn in row order. Floors, quarter lines, tables,
-    ''' columns, heights and the Fix to four decimals per block are those of tch: each floor's blocks
+    ''' columns, heights and the Fix to four decimals per block are those of CalcJusikuKoyaMenseki: each floor's blocks
     ''' against its own lines go to JusikuKoyaMenseki, floor 2 and 3 blocks against floor 1's lines
     ''' to TA1, floor 3 blocks against floor 2's lines to TA2. A block is cut as the two triangles of
-    ''' corners 0-1-2 and 0-2-3; tco gives a triangle's crossings with the quarter line that ipl
-    ''' names (1 x = ioo, 2 x = iop, 3 y = ioo, 4 y = iop).
+    ''' corners 0-1-2 and 0-2-3; FindQuarterLineCrossings gives a triangle's crossings with the quarter line that ipl
+    ''' names (1 x = QuarterLineLow, 2 x = QuarterLineHigh, 3 y = QuarterLineLow, 4 y = QuarterLineHigh).
     ''' </summary>
-    Private Sub tcl()
+    Private Sub CalcJusikuKoyaMensekiTA()
         Dim tx As Integer
         For tx = 1 To 3
-            ' X pass: columns 0 (below ioo) and 1 (above iop).
+            ' X pass: columns 0 (below QuarterLineLow) and 1 (above QuarterLineHigh).
             If ma.mh.MaxWidthX1(tx) <> ma.mh.MaxWidthX2(tx) Then
                 If ma.mh.MaxWidthX1(tx) < ma.mh.MaxWidthX2(tx) Then
-                    ioo = (ma.mh.MaxWidthX2(tx) - ma.mh.MaxWidthX1(tx)) / 4 + ma.mh.MaxWidthX1(tx)
-                    iop = ma.mh.MaxWidthX2(tx) - (ma.mh.MaxWidthX2(tx) - ma.mh.MaxWidthX1(tx)) / 4
+                    QuarterLineLow = (ma.mh.MaxWidthX2(tx) - ma.mh.MaxWidthX1(tx)) / 4 + ma.mh.MaxWidthX1(tx)
+                    QuarterLineHigh = ma.mh.MaxWidthX2(tx) - (ma.mh.MaxWidthX2(tx) - ma.mh.MaxWidthX1(tx)) / 4
                 Else
-                    ioo = (ma.mh.MaxWidthX1(tx) - ma.mh.MaxWidthX2(tx)) / 4 + ma.mh.MaxWidthX2(tx)
-                    iop = ma.mh.MaxWidthX1(tx) - (ma.mh.MaxWidthX1(tx) - ma.mh.MaxWidthX2(tx)) / 4
+                    QuarterLineLow = (ma.mh.MaxWidthX1(tx) - ma.mh.MaxWidthX2(tx)) / 4 + ma.mh.MaxWidthX2(tx)
+                    QuarterLineHigh = ma.mh.MaxWidthX1(tx) - (ma.mh.MaxWidthX1(tx) - ma.mh.MaxWidthX2(tx)) / 4
                 End If
-                tclKai(tx, ma.mh.JusikuKoyaMenseki, 1, 0)
+                AddKoyaQuarterAreaOfFloor(tx, ma.mh.JusikuKoyaMenseki, 1, 0)
                 If tx = 1 Then
-                    tclKai(2, ma.mh.JusikuKoyaMensekiTA1, 1, 0)
-                    tclKai(3, ma.mh.JusikuKoyaMensekiTA1, 1, 0)
+                    AddKoyaQuarterAreaOfFloor(2, ma.mh.JusikuKoyaMensekiTA1, 1, 0)
+                    AddKoyaQuarterAreaOfFloor(3, ma.mh.JusikuKoyaMensekiTA1, 1, 0)
                 ElseIf tx = 2 Then
-                    tclKai(3, ma.mh.JusikuKoyaMensekiTA2, 1, 0)
+                    AddKoyaQuarterAreaOfFloor(3, ma.mh.JusikuKoyaMensekiTA2, 1, 0)
                 End If
             End If
-            ' Y pass: columns 2 (below ioo) and 3 (above iop).
+            ' Y pass: columns 2 (below QuarterLineLow) and 3 (above QuarterLineHigh).
             If ma.mh.MaxWidthY1(tx) <> ma.mh.MaxWidthY2(tx) Then
                 If ma.mh.MaxWidthY1(tx) < ma.mh.MaxWidthY2(tx) Then
-                    ioo = (ma.mh.MaxWidthY2(tx) - ma.mh.MaxWidthY1(tx)) / 4 + ma.mh.MaxWidthY1(tx)
-                    iop = ma.mh.MaxWidthY2(tx) - (ma.mh.MaxWidthY2(tx) - ma.mh.MaxWidthY1(tx)) / 4
+                    QuarterLineLow = (ma.mh.MaxWidthY2(tx) - ma.mh.MaxWidthY1(tx)) / 4 + ma.mh.MaxWidthY1(tx)
+                    QuarterLineHigh = ma.mh.MaxWidthY2(tx) - (ma.mh.MaxWidthY2(tx) - ma.mh.MaxWidthY1(tx)) / 4
                 Else
-                    ioo = (ma.mh.MaxWidthY1(tx) - ma.mh.MaxWidthY2(tx)) / 4 + ma.mh.MaxWidthY2(tx)
-                    iop = ma.mh.MaxWidthY1(tx) - (ma.mh.MaxWidthY1(tx) - ma.mh.MaxWidthY2(tx)) / 4
+                    QuarterLineLow = (ma.mh.MaxWidthY1(tx) - ma.mh.MaxWidthY2(tx)) / 4 + ma.mh.MaxWidthY2(tx)
+                    QuarterLineHigh = ma.mh.MaxWidthY1(tx) - (ma.mh.MaxWidthY1(tx) - ma.mh.MaxWidthY2(tx)) / 4
                 End If
-                tclKai(tx, ma.mh.JusikuKoyaMenseki, 3, 2)
+                AddKoyaQuarterAreaOfFloor(tx, ma.mh.JusikuKoyaMenseki, 3, 2)
                 If tx = 1 Then
-                    tclKai(2, ma.mh.JusikuKoyaMensekiTA1, 3, 2)
-                    tclKai(3, ma.mh.JusikuKoyaMensekiTA1, 3, 2)
+                    AddKoyaQuarterAreaOfFloor(2, ma.mh.JusikuKoyaMensekiTA1, 3, 2)
+                    AddKoyaQuarterAreaOfFloor(3, ma.mh.JusikuKoyaMensekiTA1, 3, 2)
                 ElseIf tx = 2 Then
-                    tclKai(3, ma.mh.JusikuKoyaMensekiTA2, 3, 2)
+                    AddKoyaQuarterAreaOfFloor(3, ma.mh.JusikuKoyaMensekiTA2, 3, 2)
                 End If
             End If
         Next tx
@@ -806,10 +806,10 @@ nextstep4:
 
     ''' <summary>
     ''' For each group of floor fl, the first four kind-10 rows with column 11 not 0 are the corners;
-    ''' as in tch, a group with fewer rows adds nothing and column 15 = 1 on the fourth row skips it.
-    ''' The part below ioo (ipl = pl) goes to column c, the part above iop (ipl = pl + 1) to c + 1.
+    ''' as in CalcJusikuKoyaMenseki, a group with fewer rows adds nothing and column 15 = 1 on the fourth row skips it.
+    ''' The part below QuarterLineLow (ipl = pl) goes to column c, the part above QuarterLineHigh (ipl = pl + 1) to c + 1.
     ''' </summary>
-    Private Sub tclKai(ByVal fl As Integer, ByVal tbl(,) As Object, ByVal pl As Integer, ByVal c As Integer)
+    Private Sub AddKoyaQuarterAreaOfFloor(ByVal fl As Integer, ByVal tbl(,) As Object, ByVal pl As Integer, ByVal c As Integer)
         Dim i, j, k As Integer
         Dim kx(3), ky(3) As Double
         For j = 1 To ma.mh.Kaku4Count
@@ -821,8 +821,8 @@ nextstep4:
                     k = k + 1
                     If k = 4 Then
                         If ma.mh.CadData(i, 15) <> 1 Then
-                            tbl(fl, c) = tbl(fl, c) + Fix(tclMen(kx, ky, pl) * (ma.mh.MaxKoyaTakasa(fl) / 2.1) / 100) / 10000
-                            tbl(fl, c + 1) = tbl(fl, c + 1) + Fix(tclMen(kx, ky, pl + 1) * (ma.mh.MaxKoyaTakasa(fl) / 2.1) / 100) / 10000
+                            tbl(fl, c) = tbl(fl, c) + Fix(KoyaBlockAreaBeyondQuarter(kx, ky, pl) * (ma.mh.MaxKoyaTakasa(fl) / 2.1) / 100) / 10000
+                            tbl(fl, c + 1) = tbl(fl, c + 1) + Fix(KoyaBlockAreaBeyondQuarter(kx, ky, pl + 1) * (ma.mh.MaxKoyaTakasa(fl) / 2.1) / 100) / 10000
                         End If
                         Exit For
                     End If
@@ -835,26 +835,26 @@ nextstep4:
     ''' Area of the block with corners kx, ky that lies beyond the quarter line ipl = pl: below the
     ''' line for 1 and 3, above it for 2 and 4.
     ''' </summary>
-    Private Function tclMen(ByVal kx() As Double, ByVal ky() As Double, ByVal pl As Integer) As Double
+    Private Function KoyaBlockAreaBeyondQuarter(ByVal kx() As Double, ByVal ky() As Double, ByVal pl As Integer) As Double
         ipl = pl
-        Return tclSankaku(kx(0), ky(0), kx(1), ky(1), kx(2), ky(2)) + tclSankaku(kx(0), ky(0), kx(2), ky(2), kx(3), ky(3))
+        Return TriangleAreaBeyondQuarter(kx(0), ky(0), kx(1), ky(1), kx(2), ky(2)) + TriangleAreaBeyondQuarter(kx(0), ky(0), kx(2), ky(2), kx(3), ky(3))
     End Function
 
     ''' <summary>
     ''' Area of one triangle beyond the line ipl. A triangle wholly beyond it counts whole, one wholly
     ''' short of it (a corner on the line counts as short) counts nothing. A cut triangle is handed
-    ''' to tco in ios/iot, closed by repeating its first corner in slot 3 and starting at a corner
+    ''' to FindQuarterLineCrossings in ios/iot, closed by repeating its first corner in slot 3 and starting at a corner
     ''' that lies on the line if it has one, so the two crossings in ioq/ior are distinct. With one
     ''' corner beyond, the part is that corner with the two crossings; with two, the whole less the
     ''' third corner's part.
     ''' </summary>
-    Private Function tclSankaku(ByVal ax As Double, ByVal ay As Double, ByVal bx As Double, ByVal by As Double, ByVal cx As Double, ByVal cy As Double) As Double
+    Private Function TriangleAreaBeyondQuarter(ByVal ax As Double, ByVal ay As Double, ByVal bx As Double, ByVal by As Double, ByVal cx As Double, ByVal cy As Double) As Double
         Dim px() As Double = {ax, bx, cx}
         Dim py() As Double = {ay, by, cy}
         Dim d(2) As Double
         Dim n, nIn, nOut, nOn, s As Integer
         Dim v As Double
-        If ipl = 1 Or ipl = 3 Then v = ioo Else v = iop
+        If ipl = 1 Or ipl = 3 Then v = QuarterLineLow Else v = QuarterLineHigh
         nIn = 0 : nOut = 0 : nOn = -1
         For n = 0 To 2
             If ipl = 1 Or ipl = 2 Then d(n) = px(n) - v Else d(n) = py(n) - v
@@ -869,7 +869,7 @@ nextstep4:
             End If
         Next n
         If nIn = 0 Then Return 0
-        If nOut = 0 Then Return tclMenseki(ax, ay, bx, by, cx, cy)
+        If nOut = 0 Then Return TriangleMenseki(ax, ay, bx, by, cx, cy)
         If nOn < 0 Then s = 0 Else s = nOn
         For n = 0 To 2
             ios(n) = px((s + n) Mod 3)
@@ -877,12 +877,12 @@ nextstep4:
         Next n
         ios(3) = ios(0)
         iot(3) = iot(0)
-        tco()
+        FindQuarterLineCrossings()
         For n = 0 To 2
             If nIn = 1 And d(n) > 0 Then
-                Return tclMenseki(px(n), py(n), ioq(0), ior(0), ioq(1), ior(1))
+                Return TriangleMenseki(px(n), py(n), ioq(0), ior(0), ioq(1), ior(1))
             ElseIf nIn = 2 And d(n) < 0 Then
-                Return tclMenseki(ax, ay, bx, by, cx, cy) - tclMenseki(px(n), py(n), ioq(0), ior(0), ioq(1), ior(1))
+                Return TriangleMenseki(ax, ay, bx, by, cx, cy) - TriangleMenseki(px(n), py(n), ioq(0), ior(0), ioq(1), ior(1))
             End If
         Next n
         Return 0
@@ -891,7 +891,7 @@ nextstep4:
     ''' <summary>
     ''' Area of the triangle with the given corners.
     ''' </summary>
-    Private Function tclMenseki(ByVal ax As Double, ByVal ay As Double, ByVal bx As Double, ByVal by As Double, ByVal cx As Double, ByVal cy As Double) As Double
+    Private Function TriangleMenseki(ByVal ax As Double, ByVal ay As Double, ByVal bx As Double, ByVal by As Double, ByVal cx As Double, ByVal cy As Double) As Double
         Return Math.Abs((bx - ax) * (cy - ay) - (cx - ax) * (by - ay)) / 2
     End Function
 

@@ -7,7 +7,7 @@ Partial Public Class maincad
     ''' high-Y quarter. Four-cornered slabs are summed first, then polygonal slabs; then CalcSideEndArea runs
     ''' and everything is rounded.
     ''' </summary>
-    Private Sub tci()
+    Private Sub CalcJusikuBalMenseki()
         '地階の重複接線方向_塗面積計算
         Dim ka, kb, kc, kd As Integer
         ' Length, dx and kax serve the crossing interpolation; dx holds first the edge span and
@@ -42,15 +42,15 @@ Partial Public Class maincad
                 Continue For
             End If
             If mh.MaxWidthX1(kd) < mh.MaxWidthX2(kd) Then
-                ' ioo and iop are the quarter and three-quarter points of the span, whichever
-                ' bound is larger. With MaxWidthX1 = 0 and MaxWidthX2 = 8000, ioo = 2000 and iop =
-                ' 6000; swapping the bounds gives the same pair. Only area outside ioo..iop is
+                ' QuarterLineLow and QuarterLineHigh are the quarter and three-quarter points of the span, whichever
+                ' bound is larger. With MaxWidthX1 = 0 and MaxWidthX2 = 8000, QuarterLineLow = 2000 and QuarterLineHigh =
+                ' 6000; swapping the bounds gives the same pair. Only area outside QuarterLineLow..QuarterLineHigh is
                 ' counted.
-                ioo = ((mh.MaxWidthX2(kd) - mh.MaxWidthX1(kd)) / 4) + mh.MaxWidthX1(kd)
-                iop = mh.MaxWidthX2(kd) - ((mh.MaxWidthX2(kd) - mh.MaxWidthX1(kd)) / 4)
+                QuarterLineLow = ((mh.MaxWidthX2(kd) - mh.MaxWidthX1(kd)) / 4) + mh.MaxWidthX1(kd)
+                QuarterLineHigh = mh.MaxWidthX2(kd) - ((mh.MaxWidthX2(kd) - mh.MaxWidthX1(kd)) / 4)
             Else
-                ioo = ((mh.MaxWidthX1(kd) - mh.MaxWidthX2(kd)) / 4) + mh.MaxWidthX2(kd)
-                iop = mh.MaxWidthX1(kd) - ((mh.MaxWidthX1(kd) - mh.MaxWidthX2(kd)) / 4)
+                QuarterLineLow = ((mh.MaxWidthX1(kd) - mh.MaxWidthX2(kd)) / 4) + mh.MaxWidthX2(kd)
+                QuarterLineHigh = mh.MaxWidthX1(kd) - ((mh.MaxWidthX1(kd) - mh.MaxWidthX2(kd)) / 4)
             End If
             For kb = 1 To mh.Kaku4Count
                 ' kc counts this slab's matching lines. It is reset here so the box is rebuilt for
@@ -118,29 +118,29 @@ Partial Public Class maincad
                             ' area is added only at kc = 4. Lines after the fourth change nothing,
                             ' and a slab with fewer than four matching lines adds no area.
                             If kc = 4 Then '長方形の柱の場合、タイルが90度回転する場合があるため
-                                ' A box lying wholly between ioo and iop adds nothing. Exit For
+                                ' A box lying wholly between QuarterLineLow and QuarterLineHigh adds nothing. Exit For
                                 ' also stops the scan of this slab's remaining lines.
-                                If (ioo <= mh.wxx1 And ioo <= mh.wxx2 And iop >= mh.wxx1 And iop >= mh.wxx2) Then
+                                If (QuarterLineLow <= mh.wxx1 And QuarterLineLow <= mh.wxx2 And QuarterLineHigh >= mh.wxx1 And QuarterLineHigh >= mh.wxx2) Then
                                     Exit For
-                                ElseIf ioo > mh.wxx1 And ioo >= mh.wxx2 Then
-                                    ' Box wholly at or below ioo: its whole area counts. The
+                                ElseIf QuarterLineLow > mh.wxx1 And QuarterLineLow >= mh.wxx2 Then
+                                    ' Box wholly at or below QuarterLineLow: its whole area counts. The
                                     ' product is scaled by 0.4, divided by 1,000,000 and truncated
                                     ' to four decimals. A 1234 by 1000 box gives 1,234,000 × 0.4 /
                                     ' 100 = 4936, so 0.4936.
                                     mh.JusikuBalMenseki(kd, 0) += Fix((Math.Abs(mh.wxx2 - mh.wxx1) * Math.Abs(mh.wyy2 - mh.wyy1)) * 0.4 / 100) / 10000
-                                ElseIf ioo > mh.wxx1 And ioo < mh.wxx2 Then
-                                    ' Box straddling ioo: only the strip from wxx1 up to ioo
-                                    ' counts. A box crossing both ioo and iop adds one strip to
+                                ElseIf QuarterLineLow > mh.wxx1 And QuarterLineLow < mh.wxx2 Then
+                                    ' Box straddling QuarterLineLow: only the strip from wxx1 up to QuarterLineLow
+                                    ' counts. A box crossing both QuarterLineLow and QuarterLineHigh adds one strip to
                                     ' column 0 and one to column 1, so its middle part is left
                                     ' out.
-                                    mh.JusikuBalMenseki(kd, 0) += Fix((Math.Abs(ioo - mh.wxx1) * Math.Abs(mh.wyy2 - mh.wyy1)) * 0.4 / 100) / 10000
+                                    mh.JusikuBalMenseki(kd, 0) += Fix((Math.Abs(QuarterLineLow - mh.wxx1) * Math.Abs(mh.wyy2 - mh.wyy1)) * 0.4 / 100) / 10000
                                 End If
-                                ' Mirror of the ioo test: a box wholly at or above iop counts in
-                                ' full, and a straddling box counts only from iop up to wxx2.
-                                If iop <= mh.wxx1 And iop < mh.wxx2 Then
+                                ' Mirror of the QuarterLineLow test: a box wholly at or above QuarterLineHigh counts in
+                                ' full, and a straddling box counts only from QuarterLineHigh up to wxx2.
+                                If QuarterLineHigh <= mh.wxx1 And QuarterLineHigh < mh.wxx2 Then
                                     mh.JusikuBalMenseki(kd, 1) += Fix((Math.Abs(mh.wxx2 - mh.wxx1) * Math.Abs(mh.wyy2 - mh.wyy1)) * 0.4 / 100) / 10000
-                                ElseIf iop > mh.wxx1 And iop < mh.wxx2 Then
-                                    mh.JusikuBalMenseki(kd, 1) += Fix((Math.Abs(mh.wxx2 - iop) * Math.Abs(mh.wyy2 - mh.wyy1)) * 0.4 / 100) / 10000
+                                ElseIf QuarterLineHigh > mh.wxx1 And QuarterLineHigh < mh.wxx2 Then
+                                    mh.JusikuBalMenseki(kd, 1) += Fix((Math.Abs(mh.wxx2 - QuarterLineHigh) * Math.Abs(mh.wyy2 - mh.wyy1)) * 0.4 / 100) / 10000
                                 End If
                             End If
                         End If
@@ -155,11 +155,11 @@ Partial Public Class maincad
                 Continue For
             End If
             If mh.MaxWidthY1(kd) < mh.MaxWidthY2(kd) Then
-                ioo = ((mh.MaxWidthY2(kd) - mh.MaxWidthY1(kd)) / 4) + mh.MaxWidthY1(kd)
-                iop = mh.MaxWidthY2(kd) - ((mh.MaxWidthY2(kd) - mh.MaxWidthY1(kd)) / 4)
+                QuarterLineLow = ((mh.MaxWidthY2(kd) - mh.MaxWidthY1(kd)) / 4) + mh.MaxWidthY1(kd)
+                QuarterLineHigh = mh.MaxWidthY2(kd) - ((mh.MaxWidthY2(kd) - mh.MaxWidthY1(kd)) / 4)
             Else
-                ioo = ((mh.MaxWidthY1(kd) - mh.MaxWidthY2(kd)) / 4) + mh.MaxWidthY2(kd)
-                iop = mh.MaxWidthY1(kd) - ((mh.MaxWidthY1(kd) - mh.MaxWidthY2(kd)) / 4)
+                QuarterLineLow = ((mh.MaxWidthY1(kd) - mh.MaxWidthY2(kd)) / 4) + mh.MaxWidthY2(kd)
+                QuarterLineHigh = mh.MaxWidthY1(kd) - ((mh.MaxWidthY1(kd) - mh.MaxWidthY2(kd)) / 4)
             End If
             For kb = 1 To mh.Kaku4Count
                 kc = 0
@@ -218,17 +218,17 @@ Partial Public Class maincad
                                 End If
                             End If
                             If kc = 4 Then '長方形の柱の場合、タイルが90度回転する場合があるため
-                                If (ioo <= mh.wyy1 And ioo <= mh.wyy2 And iop >= mh.wyy1 And iop >= mh.wyy2) Then
+                                If (QuarterLineLow <= mh.wyy1 And QuarterLineLow <= mh.wyy2 And QuarterLineHigh >= mh.wyy1 And QuarterLineHigh >= mh.wyy2) Then
                                     Exit For
-                                ElseIf ioo > mh.wyy1 And ioo >= mh.wyy2 Then
+                                ElseIf QuarterLineLow > mh.wyy1 And QuarterLineLow >= mh.wyy2 Then
                                     mh.JusikuBalMenseki(kd, 2) += Fix((Math.Abs(mh.wxx2 - mh.wxx1) * Math.Abs(mh.wyy2 - mh.wyy1)) * 0.4 / 100) / 10000
-                                ElseIf ioo > mh.wyy1 And ioo < mh.wyy2 Then
-                                    mh.JusikuBalMenseki(kd, 2) += Fix((Math.Abs(mh.wxx2 - mh.wxx1) * Math.Abs(ioo - mh.wyy1)) * 0.4 / 100) / 10000
+                                ElseIf QuarterLineLow > mh.wyy1 And QuarterLineLow < mh.wyy2 Then
+                                    mh.JusikuBalMenseki(kd, 2) += Fix((Math.Abs(mh.wxx2 - mh.wxx1) * Math.Abs(QuarterLineLow - mh.wyy1)) * 0.4 / 100) / 10000
                                 End If
-                                If iop <= mh.wyy1 And iop < mh.wyy2 Then
+                                If QuarterLineHigh <= mh.wyy1 And QuarterLineHigh < mh.wyy2 Then
                                     mh.JusikuBalMenseki(kd, 3) += Fix((Math.Abs(mh.wxx2 - mh.wxx1) * Math.Abs(mh.wyy2 - mh.wyy1)) * 0.4 / 100) / 10000
-                                ElseIf iop > mh.wyy1 And iop < mh.wyy2 Then
-                                    mh.JusikuBalMenseki(kd, 3) += Fix((Math.Abs(mh.wxx2 - mh.wxx1) * Math.Abs(mh.wyy2 - iop)) * 0.4 / 100) / 10000
+                                ElseIf QuarterLineHigh > mh.wyy1 And QuarterLineHigh < mh.wyy2 Then
+                                    mh.JusikuBalMenseki(kd, 3) += Fix((Math.Abs(mh.wxx2 - mh.wxx1) * Math.Abs(mh.wyy2 - QuarterLineHigh)) * 0.4 / 100) / 10000
                                 End If
                             End If
                         End If
@@ -245,11 +245,11 @@ Partial Public Class maincad
                     Continue For
                 End If
                 If mh.MaxWidthX1(kd) < mh.MaxWidthX2(kd) Then
-                    ioo = ((mh.MaxWidthX2(kd) - mh.MaxWidthX1(kd)) / 4) + mh.MaxWidthX1(kd)
-                    iop = mh.MaxWidthX2(kd) - ((mh.MaxWidthX2(kd) - mh.MaxWidthX1(kd)) / 4)
+                    QuarterLineLow = ((mh.MaxWidthX2(kd) - mh.MaxWidthX1(kd)) / 4) + mh.MaxWidthX1(kd)
+                    QuarterLineHigh = mh.MaxWidthX2(kd) - ((mh.MaxWidthX2(kd) - mh.MaxWidthX1(kd)) / 4)
                 Else
-                    ioo = ((mh.MaxWidthX1(kd) - mh.MaxWidthX2(kd)) / 4) + mh.MaxWidthX2(kd)
-                    iop = mh.MaxWidthX1(kd) - ((mh.MaxWidthX1(kd) - mh.MaxWidthX2(kd)) / 4)
+                    QuarterLineLow = ((mh.MaxWidthX1(kd) - mh.MaxWidthX2(kd)) / 4) + mh.MaxWidthX2(kd)
+                    QuarterLineHigh = mh.MaxWidthX1(kd) - ((mh.MaxWidthX1(kd) - mh.MaxWidthX2(kd)) / 4)
                 End If
                 For kb = 1 To mh.TakakuYukaCount
                     ' For polygons kc is the next free vertex slot, starting at 1. After the scan
@@ -274,61 +274,61 @@ Partial Public Class maincad
                     ios(kc) = ios(1)
                     iot(kc) = iot(1)
 
-                    ' Clipping at ioo is needed only if some vertex lies at or below ioo.
+                    ' Clipping at QuarterLineLow is needed only if some vertex lies at or below QuarterLineLow.
                     ' Otherwise the polygon has nothing in the low quarter and control jumps to
                     ' the high-side test.
                     For ka = 1 To kc - 1
-                        If Not (ioo < ios(ka)) Then
+                        If Not (QuarterLineLow < ios(ka)) Then
                             GoTo BALL_BINX
                         End If
                     Next ka
 
-                    ' Skips the low-side clip when no vertex reaches ioo. The high-side test still
+                    ' Skips the low-side clip when no vertex reaches QuarterLineLow. The high-side test still
                     ' runs for the same slab.
                     GoTo BALL_BIN2x
 BALL_BINX:
                     '通過軌跡を求めるfor文
                     mh.TakakuCount = 0
-                    ' Builds the part of the polygon on the low side of ioo. Vertices at or below
-                    ' ioo are kept. A vertex beyond ioo is replaced by the points where its edges
-                    ' cross ioo.
+                    ' Builds the part of the polygon on the low side of QuarterLineLow. Vertices at or below
+                    ' QuarterLineLow are kept. A vertex beyond QuarterLineLow is replaced by the points where its edges
+                    ' cross QuarterLineLow.
                     For ka = 1 To kc
                         '　点が通過できる軌跡部にある脚点の場合
-                        If ioo >= ios(ka) Then
+                        If QuarterLineLow >= ios(ka) Then
                             '　　通過軌跡数を１つ増やし、X座標、Y座標を代入
                             mh.TakakuCount += 1
                             mh.TakakuX(mh.TakakuCount) = ios(ka)
                             mh.TakakuY(mh.TakakuCount) = iot(ka)
-                        ElseIf ioo < ios(ka) And ioo > ios(ka - 1) And ka > 1 Then
+                        ElseIf QuarterLineLow < ios(ka) And QuarterLineLow > ios(ka - 1) And ka > 1 Then
                             mh.TakakuCount += 1
-                            mh.TakakuX(mh.TakakuCount) = ioo
+                            mh.TakakuX(mh.TakakuCount) = QuarterLineLow
                             If iot(ka - 1) = iot(ka) Then
                                 mh.TakakuY(mh.TakakuCount) = iot(ka)
                             Else
                                 dx = Math.Abs(ios(ka - 1) - ios(ka))
-                                Length = Math.Abs(ioo - ios(ka))
+                                Length = Math.Abs(QuarterLineLow - ios(ka))
                                 kax = Length / dx
                                 dx = (iot(ka - 1) - iot(ka))
                                 mh.TakakuY(mh.TakakuCount) = iot(ka) + Fix(dx * kax * 10) / 10
                             End If
                         End If
-                        If ioo < ios(ka) And ioo > ios(ka + 1) And ka < kc Then
+                        If QuarterLineLow < ios(ka) And QuarterLineLow > ios(ka + 1) And ka < kc Then
                             '　点が交点軌跡部にある脚点の場合
                             '　　通過軌跡を１つ増やし、X座標に点のX座標を代入
                             '　　点と点の距離が等しければ現脚点のY座標を代入）
                             '　　等しくなければ距離を等分して０．１刻みに補正した上で現脚点のY座標を代入
                             mh.TakakuCount += 1
-                            mh.TakakuX(mh.TakakuCount) = ioo
+                            mh.TakakuX(mh.TakakuCount) = QuarterLineLow
                             If iot(ka + 1) = iot(ka) Then
                                 mh.TakakuY(mh.TakakuCount) = iot(ka)
                             Else
                                 dx = Math.Abs(ios(ka + 1) - ios(ka))
-                                Length = Math.Abs(ioo - ios(ka))
+                                Length = Math.Abs(QuarterLineLow - ios(ka))
                                 kax = Length / dx
                                 dx = (iot(ka + 1) - iot(ka))
                                 ' The crossing's Y is interpolated along the edge, and the offset
                                 ' is truncated to 0.1. For an edge from (3000, 500) to (1000, 0)
-                                ' with ioo = 2000: kax = 1000 / 2000 = 0.5, and Y = 500 + Fix(-500
+                                ' with QuarterLineLow = 2000: kax = 1000 / 2000 = 0.5, and Y = 500 + Fix(-500
                                 ' × 0.5 × 10) / 10 = 250.
                                 mh.TakakuY(mh.TakakuCount) = iot(ka) + Fix(dx * kax * 10) / 10
                             End If
@@ -358,49 +358,49 @@ BALL_BINX:
                     End If
 BALL_BIN2x:
                     For ka = 0 To kc - 1
-                        If Not (iop > ios(ka)) Then
+                        If Not (QuarterLineHigh > ios(ka)) Then
                             GoTo BALL_BIN
                         End If
                     Next ka
-                    ' No vertex reaches iop, so this slab adds nothing on the high side.
+                    ' No vertex reaches QuarterLineHigh, so this slab adds nothing on the high side.
                     Continue For
 BALL_BIN:
                     '通過軌跡を求めるfor文
                     mh.TakakuCount = 0
-                    ' Mirror of the low side: keeps vertices at or above iop and clips at iop
+                    ' Mirror of the low side: keeps vertices at or above QuarterLineHigh and clips at QuarterLineHigh
                     ' instead.
                     For ka = 1 To kc
                         '　点が通過できる軌跡部にある脚点の場合
-                        If iop <= ios(ka) Then
+                        If QuarterLineHigh <= ios(ka) Then
                             '　　通過軌跡数を１つ増やし、X座標、Y座標を代入
                             mh.TakakuCount += 1
                             mh.TakakuX(mh.TakakuCount) = ios(ka)
                             mh.TakakuY(mh.TakakuCount) = iot(ka)
-                        ElseIf iop > ios(ka) And iop < ios(ka - 1) And ka > 1 Then
+                        ElseIf QuarterLineHigh > ios(ka) And QuarterLineHigh < ios(ka - 1) And ka > 1 Then
                             mh.TakakuCount += 1
-                            mh.TakakuX(mh.TakakuCount) = iop
+                            mh.TakakuX(mh.TakakuCount) = QuarterLineHigh
                             If iot(ka - 1) = iot(ka) Then
                                 mh.TakakuY(mh.TakakuCount) = iot(ka)
                             Else
                                 dx = Math.Abs(ios(ka - 1) - ios(ka))
-                                Length = Math.Abs(iop - ios(ka))
+                                Length = Math.Abs(QuarterLineHigh - ios(ka))
                                 kax = Length / dx
                                 dx = (iot(ka - 1) - iot(ka))
                                 mh.TakakuY(mh.TakakuCount) = iot(ka) + Fix(dx * kax * 10) / 10
                             End If
                         End If
-                        If iop > ios(ka) And iop < ios(ka + 1) And ka < kc Then
+                        If QuarterLineHigh > ios(ka) And QuarterLineHigh < ios(ka + 1) And ka < kc Then
                             '　点が交点軌跡部にある脚点の場合
                             '　　通過軌跡を１つ増やし、X座標に点のX座標を代入
                             '　　点と点の距離が等しければ現脚点のY座標を代入）
                             '　　等しくなければ距離を等分して０．１刻みに補正した上で現脚点のY座標を代入
                             mh.TakakuCount += 1
-                            mh.TakakuX(mh.TakakuCount) = iop
+                            mh.TakakuX(mh.TakakuCount) = QuarterLineHigh
                             If iot(ka + 1) = iot(ka) Then
                                 mh.TakakuY(mh.TakakuCount) = iot(ka)
                             Else
                                 dx = Math.Abs(ios(ka + 1) - ios(ka))
-                                Length = Math.Abs(iop - ios(ka))
+                                Length = Math.Abs(QuarterLineHigh - ios(ka))
                                 kax = Length / dx
                                 dx = (iot(ka + 1) - iot(ka))
                                 mh.TakakuY(mh.TakakuCount) = iot(ka) + Fix(dx * kax * 10) / 10
@@ -431,11 +431,11 @@ BALL_BIN:
                     Continue For
                 End If
                 If mh.MaxWidthY1(kd) < mh.MaxWidthY2(kd) Then
-                    ioo = ((mh.MaxWidthY2(kd) - mh.MaxWidthY1(kd)) / 4) + mh.MaxWidthY1(kd)
-                    iop = mh.MaxWidthY2(kd) - ((mh.MaxWidthY2(kd) - mh.MaxWidthY1(kd)) / 4)
+                    QuarterLineLow = ((mh.MaxWidthY2(kd) - mh.MaxWidthY1(kd)) / 4) + mh.MaxWidthY1(kd)
+                    QuarterLineHigh = mh.MaxWidthY2(kd) - ((mh.MaxWidthY2(kd) - mh.MaxWidthY1(kd)) / 4)
                 Else
-                    ioo = ((mh.MaxWidthY1(kd) - mh.MaxWidthY2(kd)) / 4) + mh.MaxWidthY2(kd)
-                    iop = mh.MaxWidthY1(kd) - ((mh.MaxWidthY1(kd) - mh.MaxWidthY2(kd)) / 4)
+                    QuarterLineLow = ((mh.MaxWidthY1(kd) - mh.MaxWidthY2(kd)) / 4) + mh.MaxWidthY2(kd)
+                    QuarterLineHigh = mh.MaxWidthY1(kd) - ((mh.MaxWidthY1(kd) - mh.MaxWidthY2(kd)) / 4)
                 End If
                 For kb = 1 To mh.TakakuYukaCount
                     kc = 1
@@ -454,10 +454,10 @@ BALL_BIN:
                     iot(kc) = iot(1)
 
                     ' Same steps as the horizontal case, with the roles of X and Y swapped. Slabs
-                    ' are clipped against ioo and iop along Y, and the crossing's X is
+                    ' are clipped against QuarterLineLow and QuarterLineHigh along Y, and the crossing's X is
                     ' interpolated.
                     For ka = 1 To kc - 1
-                        If Not (ioo < iot(ka)) Then
+                        If Not (QuarterLineLow < iot(ka)) Then
                             GoTo BALL_BINY
                         End If
                     Next ka
@@ -468,39 +468,39 @@ BALL_BINY:
                     mh.TakakuCount = 0
                     For ka = 1 To kc
                         '　点が通過できる軌跡部にある脚点の場合
-                        If ioo >= iot(ka) Then
+                        If QuarterLineLow >= iot(ka) Then
                             '　　通過軌跡数を１つ増やし、X座標、Y座標を代入
                             mh.TakakuCount += 1
                             mh.TakakuX(mh.TakakuCount) = ios(ka)
                             mh.TakakuY(mh.TakakuCount) = iot(ka)
-                        ElseIf ioo < iot(ka) And ioo > iot(ka - 1) And ka > 1 Then
+                        ElseIf QuarterLineLow < iot(ka) And QuarterLineLow > iot(ka - 1) And ka > 1 Then
                             mh.TakakuCount += 1
-                            mh.TakakuY(mh.TakakuCount) = ioo
+                            mh.TakakuY(mh.TakakuCount) = QuarterLineLow
                             If ios(ka - 1) = ios(ka) Then
                                 mh.TakakuX(mh.TakakuCount) = ios(ka)
                             Else
                                 dx = Math.Abs(iot(ka - 1) - iot(ka))
-                                Length = Math.Abs(ioo - iot(ka))
+                                Length = Math.Abs(QuarterLineLow - iot(ka))
                                 kax = Length / dx
                                 dx = (ios(ka - 1) - ios(ka))
                                 mh.TakakuX(mh.TakakuCount) = ios(ka) + Fix(dx * kax * 10) / 10
                             End If
                         End If
-                        If ioo < iot(ka) And ioo > iot(ka + 1) And ka < kc Then
+                        If QuarterLineLow < iot(ka) And QuarterLineLow > iot(ka + 1) And ka < kc Then
                             '　点が交点軌跡部にある脚点の場合
                             '　　通過軌跡を１つ増やし、X座標に点のX座標を代入
                             '　　点と点の距離が等しければ現脚点のY座標を代入）
                             '　　等しくなければ距離を等分して０．１刻みに補正した上で現脚点のY座標を代入
                             mh.TakakuCount += 1
-                            mh.TakakuY(mh.TakakuCount) = ioo
+                            mh.TakakuY(mh.TakakuCount) = QuarterLineLow
                             If ios(ka + 1) = ios(ka) Then
                                 mh.TakakuX(mh.TakakuCount) = ios(ka)
                             Else
                                 dx = Math.Abs(iot(ka + 1) - iot(ka))
-                                Length = Math.Abs(ioo - iot(ka))
+                                Length = Math.Abs(QuarterLineLow - iot(ka))
                                 kax = Length / dx
                                 dx = (ios(ka + 1) - ios(ka))
-                                ' Interpolates X at the crossing of ioo, truncating the offset to
+                                ' Interpolates X at the crossing of QuarterLineLow, truncating the offset to
                                 ' 0.1, just as Y is found in the horizontal case.
                                 mh.TakakuX(mh.TakakuCount) = ios(ka) + Fix(dx * kax * 10) / 10
                             End If
@@ -523,7 +523,7 @@ BALL_BINY:
                     End If
 BALL_BIN2y:
                     For ka = 0 To kc - 1
-                        If Not (iop > iot(ka)) Then
+                        If Not (QuarterLineHigh > iot(ka)) Then
                             GoTo BALL_BINy2
                         End If
                     Next ka
@@ -533,36 +533,36 @@ BALL_BINy2:
                     mh.TakakuCount = 0
                     For ka = 1 To kc
                         '　点が通過できる軌跡部にある脚点の場合
-                        If iop <= iot(ka) Then
+                        If QuarterLineHigh <= iot(ka) Then
                             '　　通過軌跡数を１つ増やし、X座標、Y座標を代入
                             mh.TakakuCount += 1
                             mh.TakakuX(mh.TakakuCount) = ios(ka)
                             mh.TakakuY(mh.TakakuCount) = iot(ka)
-                        ElseIf iop > iot(ka) And iop < iot(ka - 1) And ka > 1 Then
+                        ElseIf QuarterLineHigh > iot(ka) And QuarterLineHigh < iot(ka - 1) And ka > 1 Then
                             mh.TakakuCount += 1
-                            mh.TakakuY(mh.TakakuCount) = iop
+                            mh.TakakuY(mh.TakakuCount) = QuarterLineHigh
                             If ios(ka - 1) = ios(ka) Then
                                 mh.TakakuX(mh.TakakuCount) = ios(ka)
                             Else
                                 dx = Math.Abs(iot(ka - 1) - iot(ka))
-                                Length = Math.Abs(iop - iot(ka))
+                                Length = Math.Abs(QuarterLineHigh - iot(ka))
                                 kax = Length / dx
                                 dx = (ios(ka - 1) - ios(ka))
                                 mh.TakakuX(mh.TakakuCount) = ios(ka) + Fix(dx * kax * 10) / 10
                             End If
                         End If
-                        If iop > iot(ka) And iop < iot(ka + 1) And ka < kc Then
+                        If QuarterLineHigh > iot(ka) And QuarterLineHigh < iot(ka + 1) And ka < kc Then
                             '　点が交点軌跡部にある脚点の場合
                             '　　通過軌跡を１つ増やし、X座標に点のX座標を代入
                             '　　点と点の距離が等しければ現脚点のY座標を代入）
                             '　　等しくなければ距離を等分して０．１刻みに補正した上で現脚点のY座標を代入
                             mh.TakakuCount += 1
-                            mh.TakakuY(mh.TakakuCount) = iop
+                            mh.TakakuY(mh.TakakuCount) = QuarterLineHigh
                             If ios(ka + 1) = ios(ka) Then
                                 mh.TakakuX(mh.TakakuCount) = ios(ka)
                             Else
                                 dx = Math.Abs(iot(ka + 1) - iot(ka))
-                                Length = Math.Abs(iop - iot(ka))
+                                Length = Math.Abs(QuarterLineHigh - iot(ka))
                                 kax = Length / dx
                                 dx = (ios(ka + 1) - ios(ka))
                                 mh.TakakuX(mh.TakakuCount) = ios(ka) + Fix(dx * kax * 10) / 10

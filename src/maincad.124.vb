@@ -12,7 +12,7 @@ Partial Public Class maincad
     ''' the building width. Columns 0 and 1 hold the lower and upper X quarters, and columns 2 and 3
     ''' hold the Y quarters.
     ''' </summary>
-    Private Sub tcj()
+    Private Sub AddJusikuBalKaku3Menseki()
         Dim PointX(3) As Single
         Dim PointY(3) As Single
         Dim SenHenkouC2 As Integer

@@ -1100,9 +1100,9 @@ Partial Public Class maincad
     ''' <summary>
     ''' The quarter check of storeys 1 to 3 on the strips above. Side s: 0/1 the low/high X strips
     ''' (Y walls: Y index 0/1, lists LY/RY), 2/3 the low/high Y strips (X walls: X index 0/1, lists
-    ''' DX/UX). Area MaxTakakuMenseki as tgk forms the wall-ratio area; required wall area ×
-    ''' JisinRyoku rounded up to 0.01 as toz does; existing wall the bearing walls (type 4) in the
-    ''' strip, Fix(factor × length × 10) / 100 each as tpb counts them, one row each in
+    ''' DX/UX). Area MaxTakakuMenseki as FillKaberituMenseki forms the wall-ratio area; required wall area ×
+    ''' JisinRyoku rounded up to 0.01 as CalcHituyoKabeRyo does; existing wall the bearing walls (type 4) in the
+    ''' strip, Fix(factor × length × 10) / 100 each as CalcTairyokuKabeRyo counts them, one row each in
     ''' KabeJusokuData (0 position, 1 factor, 2 length, 3 amount, 5 wall element); the ratio
     ''' existing / required cut to 0.01, 0 with nothing required, as the 床面積入力 tool forms it.
     ''' </summary>
@@ -1117,10 +1117,10 @@ Partial Public Class maincad
                 a = a + mh.JusikuKoyaMenseki(k, s) + mh.JusikuBalMenseki(k, s)
                 If k = 1 Then a = a + Fix(mh.JusikuKoyaMensekiTA1(2, s) * 100) / 100 + Fix(mh.JusikuKoyaMensekiTA1(3, s) * 100) / 100
                 If k = 2 Then a = a + Fix(mh.JusikuKoyaMensekiTA2(3, s) * 100) / 100
-                ' The direct entries tgk keeps are taken as the areas: nothing else reads them.
+                ' The direct entries FillKaberituMenseki keeps are taken as the areas: nothing else reads them.
                 If mh.TyokuKaberituMensekiChk Then a = mh.MaxKaberituMenseki(k, s)
                 mh.MaxTakakuMenseki(k, s) = a
-                ' The storey's own factor, as toz takes it: the per-row factors SonotaJisinRyoku have no source here.
+                ' The storey's own factor, as CalcHituyoKabeRyo takes it: the per-row factors SonotaJisinRyoku have no source here.
                 h = Fix(a * mh.JisinRyoku(k) * 100 + 0.9) / 100
                 ' c: the column of a wall's position across the strips (x for sides 0/1); 3 - c runs along it.
                 c = If(s < 2, 1, 2)

@@ -6,13 +6,13 @@ Imports System.Runtime.InteropServices
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
-    Private ioo, iop As Object
+    Private QuarterLineLow, QuarterLineHigh As Object
 
     '----------------------------------------------------------
     '　内部関数
     '----------------------------------------------------------
 
-    Private Sub tco()
+    Private Sub FindQuarterLineCrossings()
 
         Dim x1, y1, x2, y2, x3, y3, x4, y4, k1, m1, n1, _
             p1, q1, ß, h, i1 As Double
@@ -35,28 +35,28 @@ Partial Public Class maincad
         sxs2 = 0
         sys2 = 0
 
-        ' Modes 1 and 2 draw a vertical line at x = ioo or iop, and modes 3 and 4 a horizontal one
+        ' Modes 1 and 2 draw a vertical line at x = QuarterLineLow or QuarterLineHigh, and modes 3 and 4 a horizontal one
         ' at y. Any other mode leaves a zero-length line, so ß is 0 and no point is found.
         If ipl = 1 Then
-            xsis = ioo
+            xsis = QuarterLineLow
             ysis = -100000
-            xsis2 = ioo
+            xsis2 = QuarterLineLow
             ysis2 = 100000
         ElseIf ipl = 2 Then
-            xsis = iop
+            xsis = QuarterLineHigh
             ysis = -100000
-            xsis2 = iop
+            xsis2 = QuarterLineHigh
             ysis2 = 100000
         ElseIf ipl = 3 Then
             xsis = -100000
-            ysis = ioo
+            ysis = QuarterLineLow
             xsis2 = 100000
-            ysis2 = ioo
+            ysis2 = QuarterLineLow
         ElseIf ipl = 4 Then
             xsis = -100000
-            ysis = iop
+            ysis = QuarterLineHigh
             xsis2 = 100000
-            ysis2 = iop
+            ysis2 = QuarterLineHigh
         End If
 
         q1 = xsis2 - xsis                  'x1-x2

@@ -4,7 +4,7 @@ Partial Public Class maincad
     '-----------------------------------------------------
     '  線分（部材・壁芯等も）と指示線（四角部の１辺と同じ）の交点計算
     '-----------------------------------------------------
-    Private Sub tcq()
+    Private Sub CalcSijisenCrossPoint()
 
         Dim a As Double                          ' 係数
         Dim b As Double
@@ -25,29 +25,29 @@ Partial Public Class maincad
 
         Dim qxMin, qyMin, qxMax, qyMax As Double
 
-        ' ipk 1 to 3 and 11 to 13 give a vertical line at X = ioo or X = iop, and ipk 21 to 23 and
-        ' 31 to 33 give a horizontal line at Y = ioo or Y = iop. Any other ipk leaves all four
+        ' ipk 1 to 3 and 11 to 13 give a vertical line at X = QuarterLineLow or X = QuarterLineHigh, and ipk 21 to 23 and
+        ' 31 to 33 give a horizontal line at Y = QuarterLineLow or Y = QuarterLineHigh. Any other ipk leaves all four
         ' limits at 0, so a and c are 0 and no point is stored.
         If ipk = 1 Or ipk = 2 Or ipk = 3 Then   '　左の座標グリッド線の場合
-            qxMin = ioo         '　最小Ｘ座標
+            qxMin = QuarterLineLow         '　最小Ｘ座標
             qyMin = -100000    '　最小Ｙ座標
-            qxMax = ioo         '　最大Ｘ座標
+            qxMax = QuarterLineLow         '　最大Ｘ座標
             qyMax = 100000     '　最大Ｙ座標
         ElseIf ipk = 11 Or ipk = 12 Or ipk = 13 Then   '　正面の座標グリッド線の場合
-            qxMin = iop
+            qxMin = QuarterLineHigh
             qyMin = -100000
-            qxMax = iop
+            qxMax = QuarterLineHigh
             qyMax = 100000
         ElseIf ipk = 21 Or ipk = 22 Or ipk = 23 Then   '　右の座標グリッド線の場合
             qxMin = -100000
-            qyMin = ioo
+            qyMin = QuarterLineLow
             qxMax = 100000
-            qyMax = ioo
+            qyMax = QuarterLineLow
         ElseIf ipk = 31 Or ipk = 32 Or ipk = 33 Then   '　背面の座標グリッド線の場合
             qxMin = -100000
-            qyMin = iop
+            qyMin = QuarterLineHigh
             qxMax = 100000
-            qyMax = iop
+            qyMax = QuarterLineHigh
         End If
 
         d1 = qxMax - qxMin                  '2010
@@ -65,15 +65,15 @@ Partial Public Class maincad
         ' crossing in ioq(0) and ior(0), and pass vy = 1 stores its crossing in ioq(1) and ior(1).
         Do
             If ipk = 1 Then
-                ' Corner 0 is the only corner strictly left of X = ioo, so edges 0-1 (pass 0) and
+                ' Corner 0 is the only corner strictly left of X = QuarterLineLow, so edges 0-1 (pass 0) and
                 ' 3-0 (pass 1) cross the line. The <= lets the line run through the other end of
                 ' either edge, which is handled next.
-                If ios(0) < ioo And ioo <= ios(1) And ioo < ios(2) And ioo <= ios(3) Then           ' 前面背面
+                If ios(0) < QuarterLineLow And QuarterLineLow <= ios(1) And QuarterLineLow < ios(2) And QuarterLineLow <= ios(3) Then           ' 前面背面
                     If vy = 0 Then
                         ' The line passes exactly through corner 1, so that corner is the
                         ' crossing. The test is exact equality, so a corner off the line by any
                         ' fraction goes through the intersection path instead.
-                        If ioo = ios(1) Then
+                        If QuarterLineLow = ios(1) Then
                             ios(5) = ios(1)
                             iot(5) = iot(1)
                             GoTo D_50
@@ -83,7 +83,7 @@ Partial Public Class maincad
                         pbx = ios(1)
                         pax = iot(1)
                     ElseIf vy = 1 Then
-                        If ioo = ios(3) Then
+                        If QuarterLineLow = ios(3) Then
                             ios(5) = ios(3)
                             iot(5) = iot(3)
                             GoTo D_50
@@ -93,9 +93,9 @@ Partial Public Class maincad
                         pbx = ios(0)
                         pax = iot(0)
                     End If
-                ElseIf ios(3) < ioo And ioo <= ios(0) And ioo < ios(1) And ioo <= ios(2) Then
+                ElseIf ios(3) < QuarterLineLow And QuarterLineLow <= ios(0) And QuarterLineLow < ios(1) And QuarterLineLow <= ios(2) Then
                     If vy = 0 Then
-                        If ioo = ios(0) Then
+                        If QuarterLineLow = ios(0) Then
                             ios(5) = ios(0)
                             iot(5) = iot(0)
                             GoTo D_50
@@ -105,7 +105,7 @@ Partial Public Class maincad
                         pbx = ios(0)
                         pax = iot(0)
                     ElseIf vy = 1 Then
-                        If ioo = ios(2) Then
+                        If QuarterLineLow = ios(2) Then
                             ios(5) = ios(2)
                             iot(5) = iot(2)
                             GoTo D_50
@@ -120,7 +120,7 @@ Partial Public Class maincad
                 ' Every test here is strict, so a line exactly through a corner matches neither
                 ' branch and nothing is stored. Corner 1 is alone on the right, so the edges are
                 ' 0-1 and 1-2.
-                If ios(0) < ioo And ios(2) < ioo And ios(3) < ioo And ioo < ios(1) Then            ' 右左
+                If ios(0) < QuarterLineLow And ios(2) < QuarterLineLow And ios(3) < QuarterLineLow And QuarterLineLow < ios(1) Then            ' 右左
                     If vy = 0 Then
                         pay = ios(0)
                         jby = iot(0)
@@ -132,7 +132,7 @@ Partial Public Class maincad
                         pbx = ios(2)
                         pax = iot(2)
                     End If
-                ElseIf ios(0) < ioo And ios(1) < ioo And ios(3) < ioo And ioo < ios(2) Then
+                ElseIf ios(0) < QuarterLineLow And ios(1) < QuarterLineLow And ios(3) < QuarterLineLow And QuarterLineLow < ios(2) Then
                     If vy = 0 Then
                         pay = ios(1)
                         jby = iot(1)
@@ -149,10 +149,10 @@ Partial Public Class maincad
                 ' Two corners lie on each side. With 0 and 3 on the left the edges are 0-1 and
                 ' 2-3, with 0 and 1 on the left they are 1-2 and 3-0, and with 2 and 3 on the left
                 ' they are 3-0 and 1-2.
-                If ios(0) < ioo And ios(3) < ioo And ioo <= ios(1) And ioo <= ios(2) Then            ' 左左
+                If ios(0) < QuarterLineLow And ios(3) < QuarterLineLow And QuarterLineLow <= ios(1) And QuarterLineLow <= ios(2) Then            ' 左左
 
                     If vy = 0 Then
-                        If ioo = ios(1) Then
+                        If QuarterLineLow = ios(1) Then
                             ios(5) = ios(1)
                             iot(5) = iot(1)
                             GoTo D_50
@@ -163,7 +163,7 @@ Partial Public Class maincad
                         pax = iot(1)
 
                     ElseIf vy = 1 Then
-                        If ioo = ios(2) Then
+                        If QuarterLineLow = ios(2) Then
                             ios(5) = ios(2)
                             iot(5) = iot(2)
                             GoTo D_50
@@ -173,9 +173,9 @@ Partial Public Class maincad
                         pbx = ios(3)
                         pax = iot(3)
                     End If
-                ElseIf ios(0) < ioo And ios(1) < ioo And ioo <= ios(2) And ioo <= ios(3) Then
+                ElseIf ios(0) < QuarterLineLow And ios(1) < QuarterLineLow And QuarterLineLow <= ios(2) And QuarterLineLow <= ios(3) Then
                     If vy = 0 Then
-                        If ioo = ios(2) Then
+                        If QuarterLineLow = ios(2) Then
                             ios(5) = ios(2)
                             iot(5) = iot(2)
                             GoTo D_50
@@ -186,7 +186,7 @@ Partial Public Class maincad
                         pax = iot(2)
 
                     ElseIf vy = 1 Then
-                        If ioo = ios(3) Then
+                        If QuarterLineLow = ios(3) Then
                             ios(5) = ios(3)
                             iot(5) = iot(3)
                             GoTo D_50
@@ -196,9 +196,9 @@ Partial Public Class maincad
                         pbx = ios(0)
                         pax = iot(0)
                     End If
-                ElseIf ios(2) < ioo And ios(3) < ioo And ioo <= ios(0) And ioo <= ios(1) Then
+                ElseIf ios(2) < QuarterLineLow And ios(3) < QuarterLineLow And QuarterLineLow <= ios(0) And QuarterLineLow <= ios(1) Then
                     If vy = 0 Then
-                        If ioo = ios(0) Then
+                        If QuarterLineLow = ios(0) Then
                             ios(5) = ios(0)
                             iot(5) = iot(0)
                             GoTo D_50
@@ -209,7 +209,7 @@ Partial Public Class maincad
                         pax = iot(0)
 
                     ElseIf vy = 1 Then
-                        If ioo = ios(1) Then
+                        If QuarterLineLow = ios(1) Then
                             ios(5) = ios(1)
                             iot(5) = iot(1)
                             GoTo D_50
@@ -224,11 +224,11 @@ Partial Public Class maincad
 
             ' ....................................
             ElseIf ipk = 11 Then
-                ' Corner 1 is alone strictly right of X = iop, so the edges are 0-1 and 1-2.
+                ' Corner 1 is alone strictly right of X = QuarterLineHigh, so the edges are 0-1 and 1-2.
                 ' Corners 0 and 2 may lie on the line.
-                If ios(0) <= iop And ios(2) <= iop And ios(3) < iop And iop < ios(1) Then            '　前面背面
+                If ios(0) <= QuarterLineHigh And ios(2) <= QuarterLineHigh And ios(3) < QuarterLineHigh And QuarterLineHigh < ios(1) Then            '　前面背面
                     If vy = 0 Then
-                        If iop = ios(0) Then
+                        If QuarterLineHigh = ios(0) Then
                             ios(5) = ios(0)
                             iot(5) = iot(0)
                             GoTo D_50
@@ -238,7 +238,7 @@ Partial Public Class maincad
                         pbx = ios(1)
                         pax = iot(1)
                     ElseIf vy = 1 Then
-                        If iop = ios(2) Then
+                        If QuarterLineHigh = ios(2) Then
                             ios(5) = ios(2)
                             iot(5) = iot(2)
                             GoTo D_50
@@ -248,9 +248,9 @@ Partial Public Class maincad
                         pbx = ios(2)
                         pax = iot(2)
                     End If
-                ElseIf ios(0) < iop And ios(1) <= iop And ios(3) <= iop And iop < ios(2) Then
+                ElseIf ios(0) < QuarterLineHigh And ios(1) <= QuarterLineHigh And ios(3) <= QuarterLineHigh And QuarterLineHigh < ios(2) Then
                     If vy = 0 Then
-                        If iop = ios(1) Then
+                        If QuarterLineHigh = ios(1) Then
                             ios(5) = ios(1)
                             iot(5) = iot(1)
                             GoTo D_50
@@ -260,7 +260,7 @@ Partial Public Class maincad
                         pbx = ios(2)
                         pax = iot(2)
                     ElseIf vy = 1 Then
-                        If iop = ios(3) Then
+                        If QuarterLineHigh = ios(3) Then
                             ios(5) = ios(3)
                             iot(5) = iot(3)
                             GoTo D_50
@@ -274,7 +274,7 @@ Partial Public Class maincad
             ElseIf ipk = 12 Then
                 ' These tests are strict as for ipk 2. Corner 0 is alone on the left, so the edges
                 ' are 0-1 and 3-0.
-                If ios(0) < iop And iop < ios(1) And iop < ios(2) And iop < ios(3) Then            ' 右左
+                If ios(0) < QuarterLineHigh And QuarterLineHigh < ios(1) And QuarterLineHigh < ios(2) And QuarterLineHigh < ios(3) Then            ' 右左
 
                     If vy = 0 Then
                         pay = ios(0)
@@ -287,7 +287,7 @@ Partial Public Class maincad
                         pbx = ios(0)
                         pax = iot(0)
                     End If
-                ElseIf ios(3) < iop And iop < ios(0) And iop < ios(1) And iop < ios(2) Then
+                ElseIf ios(3) < QuarterLineHigh And QuarterLineHigh < ios(0) And QuarterLineHigh < ios(1) And QuarterLineHigh < ios(2) Then
                     If vy = 0 Then
                         pay = ios(3)
                         jby = iot(3)
@@ -301,11 +301,11 @@ Partial Public Class maincad
                     End If
                 End If
             ElseIf ipk = 13 Then
-                ' Two corners lie on each side of X = iop, in the same three layouts as ipk 3.
-                If ios(0) <= iop And ios(3) <= iop And iop < ios(1) And iop < ios(2) Then            ' 左左
+                ' Two corners lie on each side of X = QuarterLineHigh, in the same three layouts as ipk 3.
+                If ios(0) <= QuarterLineHigh And ios(3) <= QuarterLineHigh And QuarterLineHigh < ios(1) And QuarterLineHigh < ios(2) Then            ' 左左
 
                     If vy = 0 Then
-                        If iop = ios(0) Then
+                        If QuarterLineHigh = ios(0) Then
                             ios(5) = ios(0)
                             iot(5) = iot(0)
                             GoTo D_50
@@ -316,7 +316,7 @@ Partial Public Class maincad
                         pax = iot(1)
 
                     ElseIf vy = 1 Then
-                        If iop = ios(3) Then
+                        If QuarterLineHigh = ios(3) Then
                             ios(5) = ios(3)
                             iot(5) = iot(3)
                             GoTo D_50
@@ -326,9 +326,9 @@ Partial Public Class maincad
                         pbx = ios(3)
                         pax = iot(3)
                     End If
-                ElseIf ios(0) <= iop And ios(1) <= iop And iop < ios(2) And iop < ios(3) Then
+                ElseIf ios(0) <= QuarterLineHigh And ios(1) <= QuarterLineHigh And QuarterLineHigh < ios(2) And QuarterLineHigh < ios(3) Then
                     If vy = 0 Then
-                        If iop = ios(1) Then
+                        If QuarterLineHigh = ios(1) Then
                             ios(5) = ios(1)
                             iot(5) = iot(1)
                             GoTo D_50
@@ -339,7 +339,7 @@ Partial Public Class maincad
                         pax = iot(2)
 
                     ElseIf vy = 1 Then
-                        If iop = ios(0) Then
+                        If QuarterLineHigh = ios(0) Then
                             ios(5) = ios(0)
                             iot(5) = iot(0)
                             GoTo D_50
@@ -349,9 +349,9 @@ Partial Public Class maincad
                         pbx = ios(0)
                         pax = iot(0)
                     End If
-                ElseIf ios(2) <= iop And ios(3) <= iop And iop < ios(0) And iop < ios(1) Then
+                ElseIf ios(2) <= QuarterLineHigh And ios(3) <= QuarterLineHigh And QuarterLineHigh < ios(0) And QuarterLineHigh < ios(1) Then
                     If vy = 0 Then
-                        If iop = ios(3) Then
+                        If QuarterLineHigh = ios(3) Then
                             ios(5) = ios(3)
                             iot(5) = iot(3)
                             GoTo D_50
@@ -362,7 +362,7 @@ Partial Public Class maincad
                         pax = iot(0)
 
                     ElseIf vy = 1 Then
-                        If iop = ios(2) Then
+                        If QuarterLineHigh = ios(2) Then
                             ios(5) = ios(2)
                             iot(5) = iot(2)
                             GoTo D_50
@@ -375,10 +375,10 @@ Partial Public Class maincad
                 End If
             ElseIf ipk = 21 Then
                 ' From ipk 21 on, the tests compare the Y values in iot with the line. Corner 2 is
-                ' alone below Y = ioo, so the edges are 2-3 and 1-2.
-                If iot(2) < ioo And ioo < iot(0) And ioo <= iot(1) And ioo <= iot(3) Then            '　上下
+                ' alone below Y = QuarterLineLow, so the edges are 2-3 and 1-2.
+                If iot(2) < QuarterLineLow And QuarterLineLow < iot(0) And QuarterLineLow <= iot(1) And QuarterLineLow <= iot(3) Then            '　上下
                     If vy = 0 Then
-                        If ioo = iot(3) Then
+                        If QuarterLineLow = iot(3) Then
                             ios(5) = ios(3)
                             iot(5) = iot(3)
                             GoTo D_50
@@ -388,7 +388,7 @@ Partial Public Class maincad
                         pbx = ios(3)
                         pax = iot(3)
                     ElseIf vy = 1 Then
-                        If ioo = iot(1) Then
+                        If QuarterLineLow = iot(1) Then
                             ios(5) = ios(1)
                             iot(5) = iot(1)
                             GoTo D_50
@@ -398,9 +398,9 @@ Partial Public Class maincad
                         pbx = ios(2)
                         pax = iot(2)
                     End If
-                ElseIf iot(3) < ioo And ioo <= iot(0) And ioo < iot(1) And ioo <= iot(2) Then
+                ElseIf iot(3) < QuarterLineLow And QuarterLineLow <= iot(0) And QuarterLineLow < iot(1) And QuarterLineLow <= iot(2) Then
                     If vy = 0 Then
-                        If ioo = iot(0) Then
+                        If QuarterLineLow = iot(0) Then
                             ios(5) = ios(0)
                             iot(5) = iot(0)
                             GoTo D_50
@@ -410,7 +410,7 @@ Partial Public Class maincad
                         pbx = ios(0)
                         pax = iot(0)
                     ElseIf vy = 1 Then
-                        If ioo = iot(2) Then
+                        If QuarterLineLow = iot(2) Then
                             ios(5) = ios(2)
                             iot(5) = iot(2)
                             GoTo D_50
@@ -423,7 +423,7 @@ Partial Public Class maincad
                 End If
             ElseIf ipk = 22 Then
                 ' These tests are strict. Corner 0 is alone above, so the edges are 3-0 and 0-1.
-                If iot(1) < ioo And iot(2) < ioo And iot(3) < ioo And ioo < iot(0) Then            '　上下
+                If iot(1) < QuarterLineLow And iot(2) < QuarterLineLow And iot(3) < QuarterLineLow And QuarterLineLow < iot(0) Then            '　上下
                     If vy = 0 Then
                         pay = ios(3)
                         jby = iot(3)
@@ -435,7 +435,7 @@ Partial Public Class maincad
                         pbx = ios(1)
                         pax = iot(1)
                     End If
-                ElseIf iot(0) < ioo And iot(2) < ioo And iot(3) < ioo And ioo < iot(1) Then
+                ElseIf iot(0) < QuarterLineLow And iot(2) < QuarterLineLow And iot(3) < QuarterLineLow And QuarterLineLow < iot(1) Then
                     If vy = 0 Then
                         pay = ios(0)
                         jby = iot(0)
@@ -449,12 +449,12 @@ Partial Public Class maincad
                     End If
                 End If
             ElseIf ipk = 23 Then
-                ' Two corners lie on each side of Y = ioo. With 1 and 2 below the edges are 2-3
+                ' Two corners lie on each side of Y = QuarterLineLow. With 1 and 2 below the edges are 2-3
                 ' and 0-1, with 0 and 3 below they are 0-1 and 2-3, and with 2 and 3 below they
                 ' are 3-0 and 1-2.
-                If iot(1) < ioo And iot(2) < ioo And ioo <= iot(0) And ioo <= iot(3) Then            '　上下
+                If iot(1) < QuarterLineLow And iot(2) < QuarterLineLow And QuarterLineLow <= iot(0) And QuarterLineLow <= iot(3) Then            '　上下
                     If vy = 0 Then
-                        If ioo = iot(3) Then
+                        If QuarterLineLow = iot(3) Then
                             ios(5) = ios(3)
                             iot(5) = iot(3)
                             GoTo D_50
@@ -464,7 +464,7 @@ Partial Public Class maincad
                         pbx = ios(3)
                         pax = iot(3)
                     ElseIf vy = 1 Then
-                        If ioo = iot(0) Then
+                        If QuarterLineLow = iot(0) Then
                             ios(5) = ios(0)
                             iot(5) = iot(0)
                             GoTo D_50
@@ -474,9 +474,9 @@ Partial Public Class maincad
                         pbx = ios(1)
                         pax = iot(1)
                     End If
-                ElseIf iot(0) < ioo And iot(3) < ioo And ioo <= iot(1) And ioo <= iot(2) Then
+                ElseIf iot(0) < QuarterLineLow And iot(3) < QuarterLineLow And QuarterLineLow <= iot(1) And QuarterLineLow <= iot(2) Then
                     If vy = 0 Then
-                        If ioo = iot(1) Then
+                        If QuarterLineLow = iot(1) Then
                             ios(5) = ios(1)
                             iot(5) = iot(1)
                             GoTo D_50
@@ -486,7 +486,7 @@ Partial Public Class maincad
                         pbx = ios(1)
                         pax = iot(1)
                     ElseIf vy = 1 Then
-                        If ioo = iot(2) Then
+                        If QuarterLineLow = iot(2) Then
                             ios(5) = ios(2)
                             iot(5) = iot(2)
                             GoTo D_50
@@ -496,9 +496,9 @@ Partial Public Class maincad
                         pbx = ios(3)
                         pax = iot(3)
                     End If
-                ElseIf iot(2) < ioo And iot(3) < ioo And ioo <= iot(0) And ioo <= iot(1) Then
+                ElseIf iot(2) < QuarterLineLow And iot(3) < QuarterLineLow And QuarterLineLow <= iot(0) And QuarterLineLow <= iot(1) Then
                     If vy = 0 Then
-                        If ioo = iot(0) Then
+                        If QuarterLineLow = iot(0) Then
                             ios(5) = ios(0)
                             iot(5) = iot(0)
                             GoTo D_50
@@ -508,7 +508,7 @@ Partial Public Class maincad
                         pbx = ios(0)
                         pax = iot(0)
                     ElseIf vy = 1 Then
-                        If ioo = iot(1) Then
+                        If QuarterLineLow = iot(1) Then
                             ios(5) = ios(1)
                             iot(5) = iot(1)
                             GoTo D_50
@@ -522,10 +522,10 @@ Partial Public Class maincad
 
                 ' ....................................
             ElseIf ipk = 31 Then
-                ' Corner 0 is alone above Y = iop, so the edges are 3-0 and 0-1.
-                If iot(1) <= iop And iot(2) < iop And iot(3) <= iop And iop < iot(0) Then            '　上下
+                ' Corner 0 is alone above Y = QuarterLineHigh, so the edges are 3-0 and 0-1.
+                If iot(1) <= QuarterLineHigh And iot(2) < QuarterLineHigh And iot(3) <= QuarterLineHigh And QuarterLineHigh < iot(0) Then            '　上下
                     If vy = 0 Then
-                        If iop = iot(3) Then
+                        If QuarterLineHigh = iot(3) Then
                             ios(5) = ios(3)
                             iot(5) = iot(3)
                             GoTo D_50
@@ -535,7 +535,7 @@ Partial Public Class maincad
                         pbx = ios(0)
                         pax = iot(0)
                     ElseIf vy = 1 Then
-                        If iop = iot(1) Then
+                        If QuarterLineHigh = iot(1) Then
                             ios(5) = ios(1)
                             iot(5) = iot(1)
                             GoTo D_50
@@ -545,9 +545,9 @@ Partial Public Class maincad
                         pbx = ios(1)
                         pax = iot(1)
                     End If
-                ElseIf iot(0) <= iop And iot(2) <= iop And iot(3) < iop And iop < iot(1) Then
+                ElseIf iot(0) <= QuarterLineHigh And iot(2) <= QuarterLineHigh And iot(3) < QuarterLineHigh And QuarterLineHigh < iot(1) Then
                     If vy = 0 Then
-                        If iop = iot(0) Then
+                        If QuarterLineHigh = iot(0) Then
                             ios(5) = ios(0)
                             iot(5) = iot(0)
                             GoTo D_50
@@ -557,7 +557,7 @@ Partial Public Class maincad
                         pbx = ios(1)
                         pax = iot(1)
                     ElseIf vy = 1 Then
-                        If iop = iot(2) Then
+                        If QuarterLineHigh = iot(2) Then
                             ios(5) = ios(2)
                             iot(5) = iot(2)
                             GoTo D_50
@@ -570,7 +570,7 @@ Partial Public Class maincad
                 End If
             ElseIf ipk = 32 Then
                 ' These tests are strict. Corner 2 is alone below, so the edges are 2-3 and 1-2.
-                If iot(2) < iop And iop < iot(0) And iop < iot(1) And iop < iot(3) Then            '　上下
+                If iot(2) < QuarterLineHigh And QuarterLineHigh < iot(0) And QuarterLineHigh < iot(1) And QuarterLineHigh < iot(3) Then            '　上下
                     If vy = 0 Then
                         pay = ios(2)
                         jby = iot(2)
@@ -582,7 +582,7 @@ Partial Public Class maincad
                         pbx = ios(2)
                         pax = iot(2)
                     End If
-                ElseIf iot(3) < iop And iop < iot(0) And iop < iot(1) And iop < iot(2) Then
+                ElseIf iot(3) < QuarterLineHigh And QuarterLineHigh < iot(0) And QuarterLineHigh < iot(1) And QuarterLineHigh < iot(2) Then
                     If vy = 0 Then
                         pay = ios(3)
                         jby = iot(3)
@@ -596,10 +596,10 @@ Partial Public Class maincad
                     End If
                 End If
             ElseIf ipk = 33 Then
-                ' Two corners lie on each side of Y = iop, in the same three layouts as ipk 23.
-                If iot(1) <= iop And iot(2) <= iop And iop < iot(0) And iop < iot(3) Then            '　上下
+                ' Two corners lie on each side of Y = QuarterLineHigh, in the same three layouts as ipk 23.
+                If iot(1) <= QuarterLineHigh And iot(2) <= QuarterLineHigh And QuarterLineHigh < iot(0) And QuarterLineHigh < iot(3) Then            '　上下
                     If vy = 0 Then
-                        If iop = iot(2) Then
+                        If QuarterLineHigh = iot(2) Then
                             ios(5) = ios(2)
                             iot(5) = iot(2)
                             GoTo D_50
@@ -609,7 +609,7 @@ Partial Public Class maincad
                         pbx = ios(3)
                         pax = iot(3)
                     ElseIf vy = 1 Then
-                        If iop = iot(1) Then
+                        If QuarterLineHigh = iot(1) Then
                             ios(5) = ios(1)
                             iot(5) = iot(1)
                             GoTo D_50
@@ -619,9 +619,9 @@ Partial Public Class maincad
                         pbx = ios(1)
                         pax = iot(1)
                     End If
-                ElseIf iot(0) <= iop And iot(3) <= iop And iop < iot(1) And iop < iot(2) Then
+                ElseIf iot(0) <= QuarterLineHigh And iot(3) <= QuarterLineHigh And QuarterLineHigh < iot(1) And QuarterLineHigh < iot(2) Then
                     If vy = 0 Then
-                        If iop = iot(0) Then
+                        If QuarterLineHigh = iot(0) Then
                             ios(5) = ios(0)
                             iot(5) = iot(0)
                             GoTo D_50
@@ -631,7 +631,7 @@ Partial Public Class maincad
                         pbx = ios(1)
                         pax = iot(1)
                     ElseIf vy = 1 Then
-                        If iop = iot(3) Then
+                        If QuarterLineHigh = iot(3) Then
                             ios(5) = ios(3)
                             iot(5) = iot(3)
                             GoTo D_50
@@ -641,9 +641,9 @@ Partial Public Class maincad
                         pbx = ios(3)
                         pax = iot(3)
                     End If
-                ElseIf iot(2) <= iop And iot(3) <= iop And iop < iot(0) And iop < iot(1) Then
+                ElseIf iot(2) <= QuarterLineHigh And iot(3) <= QuarterLineHigh And QuarterLineHigh < iot(0) And QuarterLineHigh < iot(1) Then
                     If vy = 0 Then
-                        If iop = iot(3) Then
+                        If QuarterLineHigh = iot(3) Then
                             ios(5) = ios(3)
                             iot(5) = iot(3)
                             GoTo D_50
@@ -653,7 +653,7 @@ Partial Public Class maincad
                         pbx = ios(0)
                         pax = iot(0)
                     ElseIf vy = 1 Then
-                        If iop = iot(2) Then
+                        If QuarterLineHigh = iot(2) Then
                             ios(5) = ios(2)
                             iot(5) = iot(2)
                             GoTo D_50
@@ -686,7 +686,7 @@ Partial Public Class maincad
                 ' 平行
             Else
                 ' This solves a*x + c*y + e = 0 (the grid line) together with b*x + d*y + f = 0
-                ' (the edge) by Cramer's rule. Take ioo = 50 and an edge from (40,10) to (60,30).
+                ' (the edge) by Cramer's rule. Take QuarterLineLow = 50 and an edge from (40,10) to (60,30).
                 ' Then a = -200000, c = 0, e = 10000000, b = -20, d = 20, f = 600 and d4 =
                 ' -4000000, which gives x = 50 and y = 20. Fix truncates toward zero rather than
                 ' rounding, so 12.37 becomes 12.3 and -12.37 becomes -12.3.

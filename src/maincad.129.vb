@@ -9,7 +9,7 @@ Partial Public Class maincad
     Dim ZOOMWidth As Integer
     Dim ZOOMHeight As Integer
 
-    Private Sub tcr()
+    Private Sub DrawJikugumiView()
         ' Any failing statement is skipped and drawing goes on, so an error can leave a partly
         ' drawn picture without being reported.
         On Error Resume Next
@@ -145,31 +145,31 @@ Partial Public Class maincad
                     ZOOMG.DrawLine(GridColor1, ZOOMXPSET, 9300, ZOOMXPSET2, 9300)
                 End If
             End If
-            Call tcx()
+            Call RecalcJunKabeBairitu()
             If mh.JikuHyoji = 1 Or mh.JikuHyoji = 2 Then
-                Call tct()
-                Call tcv()
-                ' iqd is cleared at the end of every redraw, so setting it suppresses tev
+                Call DrawJikugumiXYLine()
+                Call CollectJikugumiCellsOnSin()
+                ' iqd is cleared at the end of every redraw, so setting it suppresses UpdateKabeRyoForJikugumi
                 ' for the next redraw only.
                 If iqd = False Then
-                    Call tev()
+                    Call UpdateKabeRyoForJikugumi()
                 End If
-                Call tee()
-                Call ten()
+                Call DrawJikugumiSetugoLabels()
+                Call UpdateSujikaiCounts()
             ElseIf mh.JikuHyoji = 3 Then
                 If iqd = False Then
-                    Call tev()
+                    Call UpdateKabeRyoForJikugumi()
                 End If
-                Call tcu()
-                Call tcw()
-                Call tee()
+                Call DrawJikugumiNanameLine()
+                Call CollectJikugumiCellsOnNanameSin()
+                Call DrawJikugumiSetugoLabels()
             End If
         Else
             '図面の座標の線
             If ZOOMYPSET2 < 0 And ZOOMYPSET > 0 Then
                 ZOOMG.DrawLine(Pens.Orange, CInt(ZOOMXPSET), CInt(0), CInt(ZOOMXPSET2), CInt(0))
             End If
-            Call tdi()
+            Call DrawRitumenDxfData()
         End If
         ' When HozonCHK is True all six flags take its value; when False they keep their current
         ' values.
@@ -374,11 +374,11 @@ Partial Public Class maincad
 
     ''' <summary>
     ''' Rebuilds the frame cells in imz for the grid line that JikuHyoji 1 (the X line chosen by
-    ''' YTori) or 2 (the Y line chosen by XTori) shows, and draws each through tcy. A cell is a
+    ''' YTori) or 2 (the Y line chosen by XTori) shows, and draws each through DrawJikugumiCell. A cell is a
     ''' bearing wall (type 4) or partial wall (type 41) of storey 1 to 3 whose two ends lie within
-    ''' SakuzuGosa of the line. Only the first matching grid line is used, as in tct.
+    ''' SakuzuGosa of the line. Only the first matching grid line is used, as in DrawJikugumiXYLine.
     ''' </summary>
-    Private Sub tcv()
+    Private Sub CollectJikugumiCellsOnSin()
         Dim i, j, k As Integer
         Dim p As Double
         ina = 0
@@ -410,12 +410,12 @@ Partial Public Class maincad
     End Sub
 
     ''' <summary>
-    ''' Same as tcv for the slanted frame line NTori: the walls whose two ends lie within
+    ''' Same as CollectJikugumiCellsOnSin for the slanted frame line NTori: the walls whose two ends lie within
     ''' SakuzuGosa of the line through NanameSinData(NTori, 1..4) become cells, placed along X
-    ''' (column 1) when NanameSinData(NTori, 0) is 3 and along Y (column 2) when it is 4, as tcu
+    ''' (column 1) when NanameSinData(NTori, 0) is 3 and along Y (column 2) when it is 4, as DrawJikugumiNanameLine
     ''' places the frame.
     ''' </summary>
-    Private Sub tcw()
+    Private Sub CollectJikugumiCellsOnNanameSin()
         Dim j, k, c As Integer
         Dim x1, y1, x2, y2, L As Double
         ina = 0
@@ -443,11 +443,11 @@ Partial Public Class maincad
     End Sub
 
     ''' <summary>
-    ''' Adds CadData row j of storey k as the next frame cell in imz and draws it with tcy. Column
+    ''' Adds CadData row j of storey k as the next frame cell in imz and draws it with DrawJikugumiCell. Column
     ''' 0 keeps the row, columns 1 to 4 the box in the elevation (a1 to a2 along the line, and up
     ''' from the sill at 500, 3300 or 6300 to the beam at 3000, 6000 or 9000 where the frame view
     ''' draws the storeys), and columns 5 to 15 are copied from the row, so that sub_bord_MouseUp
-    ''' finds the wall under a click and tcy draws its specification.
+    ''' finds the wall under a click and DrawJikugumiCell draws its specification.
     ''' </summary>
     Private Sub 軸組セル追加(ByVal j As Integer, ByVal k As Integer, ByVal a1 As Double, ByVal a2 As Double)
         Dim c As Integer
@@ -464,16 +464,16 @@ Partial Public Class maincad
         For c = 5 To 15
             imz(ina, c) = mh.CadData(j, c)
         Next c
-        inb = ina
-        tcy()
+        JikugumiCellIndex = ina
+        DrawJikugumiCell()
     End Sub
 
     ''' <summary>
     ''' Brings the wall amounts up to date when the frame view is redrawn, as the main redraw does
-    ''' for the plan: tpb for the bearing walls, then tpa for the partial walls and the totals.
+    ''' for the plan: CalcTairyokuKabeRyo for the bearing walls, then CalcJuntaiKabeRyo for the partial walls and the totals.
     ''' </summary>
-    Private Sub tev()
-        tpb()
-        tpa()
+    Private Sub UpdateKabeRyoForJikugumi()
+        CalcTairyokuKabeRyo()
+        CalcJuntaiKabeRyo()
     End Sub
 End Class

@@ -6,7 +6,7 @@ Partial Public Class maincad
     ''' </summary>
     Dim APHCHGAOJI As Integer       '別階フラグ(初回の平面図は変わりのため)
     ''' <summary>
-    ''' Plan-drawing state, stepped by the floor buttons and read by tfm. States 1 to 8 have option
+    ''' Plan-drawing state, stepped by the floor buttons and read by SetLineOptionsForPlanState. States 1 to 8 have option
     ''' sets; 9 is only passed through.
     ''' </summary>
     Dim WORKAOJICHK As Integer
@@ -17,7 +17,7 @@ Partial Public Class maincad
     Dim KAITEIFORMCHK As Integer        '階表示FORMの表示
     Private KaiteiSaihyojiSkip As Boolean
 
-    Private Sub tfl() 'PTR:20120925
+    Private Sub ListSpanBunkatuPositions() 'PTR:20120925
         '-------------------------------------------------------------------	
         '	機能：スパンの分割位置を表示する
         '	引数： 
@@ -263,7 +263,7 @@ Partial Public Class maincad
                 RadioButton交点.FlatStyle = FlatStyle.Popup
                 ToolStripStatusLabel4.Text = ml.pix
                 mh.PointStyle = 2
-                tik()
+                CollectCrossPoints()
             Case 84
                 If Not RadioButton線上点.Checked Then Exit Sub '大項目 - 構造編
                 RadioButton線上点.FlatStyle = FlatStyle.Popup
@@ -285,7 +285,7 @@ Partial Public Class maincad
         ' also suppresses it.
         If Not mh.GRIDONCHK Then
             If mh.DXF_HyojiChk Then
-                tcr()
+                DrawJikugumiView()
             Else
                 If APHCHGAOJI = 0 Then GamenSaihyoji()
             End If
@@ -360,16 +360,16 @@ Partial Public Class maincad
             Case 96
                 If Not RadioButton当階.Checked Then Exit Sub '大項目 - 構造編    追加-090918
                 RadioButton当階.FlatStyle = FlatStyle.Popup
-                ' This case calls tfm directly; for the other two cases tfm runs from the Click
+                ' This case calls SetLineOptionsForPlanState directly; for the other two cases SetLineOptionsForPlanState runs from the Click
                 ' handler.
                 If mh.WorkSentakuSyile = 20 Then '伏図作成中
                     WORKAOJICHK = 1     '当階モードへ
-                    tfm()
+                    SetLineOptionsForPlanState()
                 End If
             Case 97
                 If Not RadioButton上階.Checked Then Exit Sub '大項目 - 構造編    追加-090918
                 RadioButton上階.FlatStyle = FlatStyle.Popup
-                ' 9 has no option set in tfm; the Click handler that follows decrements it to 8.
+                ' 9 has no option set in SetLineOptionsForPlanState; the Click handler that follows decrements it to 8.
                 If mh.WorkSentakuSyile = 20 And WORKAOJICHK = 1 Then '伏図作成中
                     WORKAOJICHK = 9     '当階モードから上階へ
                 End If
@@ -433,7 +433,7 @@ Partial Public Class maincad
                     End If
                 End If
             End If
-            tfm()
+            SetLineOptionsForPlanState()
             GamenSaihyoji()
         Else                                '当階では
             ' KAITEIFORMCHK = 1 means the CheckedChanged handler has just redrawn for this click,
@@ -458,7 +458,7 @@ Partial Public Class maincad
     ''' WORKAOJICHK. It keeps mh.HasiraHutanChk equal to the number of the checked 柱負担分割 option. For
     ''' a value outside 1..8 only the roof and floor-area line options change, to disabled.
     ''' </summary>
-    Private Sub tfm()
+    Private Sub SetLineOptionsForPlanState()
 
         ' Disabled first; only states 1, 7 and 8 enable them again.
         RadioButton屋根ライン.Enabled = False

@@ -5,9 +5,9 @@ Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
     'ImageオブジェクトのGraphicsオブジェクトを作成する
-    Private inz As Graphics
-    Private iog As Integer
-    Private ioh As Integer
+    Private RitumenGraphics As Graphics
+    Private RitumenViewWidth As Integer
+    Private RitumenViewHeight As Integer
 
 
     ''' <summary>
@@ -15,7 +15,7 @@ Partial Public Class maincad
     ''' 0 sits 4/5 of the way down, before the GentenX/GentenY shifts, which are fractions of the
     ''' panel size.
     ''' </summary>
-    Private Sub tcs()
+    Private Sub RedrawRitumenView()
 
         ' Any failing statement is skipped and drawing goes on, so text and fnt can keep values
         ' from earlier steps.
@@ -30,26 +30,26 @@ Partial Public Class maincad
         Dim oldImage As Image = ritumen_bord.Image
         ritumen_bord.Image = canvas
         If oldImage IsNot Nothing Then oldImage.Dispose()
-        If inz IsNot Nothing Then inz.Dispose()
-        inz = Graphics.FromImage(ritumen_bord.Image)
-        inz.TextRenderingHint = TextRenderingHint.AntiAliasGridFit        '文字に緩やかなエッジ
+        If RitumenGraphics IsNot Nothing Then RitumenGraphics.Dispose()
+        RitumenGraphics = Graphics.FromImage(ritumen_bord.Image)
+        RitumenGraphics.TextRenderingHint = TextRenderingHint.AntiAliasGridFit        '文字に緩やかなエッジ
 
 
-        iog = ritumen_bord.Width
-        ioh = ritumen_bord.Height
+        RitumenViewWidth = ritumen_bord.Width
+        RitumenViewHeight = ritumen_bord.Height
 
         '原点設定
 
         '(原点は底部中央)
-        inz.TranslateTransform(CSng(iog / 2.0# + iog * ma.mh.GentenX), CSng(ioh * 4 / 5.0# + ioh * ma.mh.GentenY))
+        RitumenGraphics.TranslateTransform(CSng(RitumenViewWidth / 2.0# + RitumenViewWidth * ma.mh.GentenX), CSng(RitumenViewHeight * 4 / 5.0# + RitumenViewHeight * ma.mh.GentenY))
 
 
         'スケール設定
-        inz.ScaleTransform(CSng(ma.mh.scaleFactor), CSng(-ma.mh.scaleFactor))
+        RitumenGraphics.ScaleTransform(CSng(ma.mh.scaleFactor), CSng(-ma.mh.scaleFactor))
 
         '画面表示範囲
-        iog = Int(iog / ma.mh.scaleFactor)
-        ioh = Int(ioh / ma.mh.scaleFactor)
+        RitumenViewWidth = Int(RitumenViewWidth / ma.mh.scaleFactor)
+        RitumenViewHeight = Int(RitumenViewHeight / ma.mh.scaleFactor)
 
         Dim fnt As Font
         Dim gridPos As Integer
@@ -70,38 +70,38 @@ Partial Public Class maincad
         Dim leftX As Integer
         Dim rightX As Integer
 
-        ' These are the visible edges in world units. With iog 16000 and GentenX 0 they run from
+        ' These are the visible edges in world units. With RitumenViewWidth 16000 and GentenX 0 they run from
         ' -8000 to 8000.
-        leftX = Int(0 - iog / 2.0# - iog * ma.mh.GentenX)
-        rightX = Int(iog / 2.0# - iog * ma.mh.GentenX)
+        leftX = Int(0 - RitumenViewWidth / 2.0# - RitumenViewWidth * ma.mh.GentenX)
+        rightX = Int(RitumenViewWidth / 2.0# - RitumenViewWidth * ma.mh.GentenX)
 
-        topY = Int(ioh * 4 / 5.0# + ioh * ma.mh.GentenY)
-        bottomY = Int(0 - ioh / 5.0# + ioh * ma.mh.GentenY)
+        topY = Int(RitumenViewHeight * 4 / 5.0# + RitumenViewHeight * ma.mh.GentenY)
+        bottomY = Int(0 - RitumenViewHeight / 5.0# + RitumenViewHeight * ma.mh.GentenY)
 
         gridPen = New Pen(ColorTranslator.FromOle(RGB(240, 240, 240)))
 
         '原点に一本線
         If bottomY < 0 And topY > 0 Then
-            inz.DrawLine(Pens.Orange, leftX, 0, rightX, 0)
+            RitumenGraphics.DrawLine(Pens.Orange, leftX, 0, rightX, 0)
         End If
 
-        ' The margins are painted after tdi(), so anything it draws outside the frame is covered.
-        tdi()
+        ' The margins are painted after DrawRitumenDxfData(), so anything it draws outside the frame is covered.
+        DrawRitumenDxfData()
 
         ' The margins are fixed in screen pixels, 30 at the sides and bottom and 20 at the top.
         ' Dividing by the scale keeps them that size at any zoom.
         sideMargin = Int(30.0# / ma.mh.scaleFactor)
         topMargin = Int(20.0# / ma.mh.scaleFactor)
 
-        inz.FillRectangle(Brushes.White, leftX, topY - topMargin, rightX - leftX, topMargin)
+        RitumenGraphics.FillRectangle(Brushes.White, leftX, topY - topMargin, rightX - leftX, topMargin)
 
-        inz.FillRectangle(Brushes.White, leftX, bottomY, rightX - leftX, sideMargin)
-        inz.FillRectangle(Brushes.White, leftX, bottomY, sideMargin, topY - bottomY)
-        inz.FillRectangle(Brushes.White, rightX - sideMargin, bottomY, sideMargin, topY - bottomY)
+        RitumenGraphics.FillRectangle(Brushes.White, leftX, bottomY, rightX - leftX, sideMargin)
+        RitumenGraphics.FillRectangle(Brushes.White, leftX, bottomY, sideMargin, topY - bottomY)
+        RitumenGraphics.FillRectangle(Brushes.White, rightX - sideMargin, bottomY, sideMargin, topY - bottomY)
 
         gridPen.DashStyle = DashStyle.Solid
 
-        inz.DrawRectangle(Pens.Orange, leftX + sideMargin, bottomY + sideMargin, rightX - leftX - sideMargin * 2, topY - bottomY - sideMargin - topMargin)
+        RitumenGraphics.DrawRectangle(Pens.Orange, leftX + sideMargin, bottomY + sideMargin, rightX - leftX - sideMargin * 2, topY - bottomY - sideMargin - topMargin)
 
         text = ""
 
@@ -115,7 +115,7 @@ Partial Public Class maincad
 
         ' Flips Y back so text is upright. From here a world height h is drawn at -h, which is why
         ' -bottomY and -500 appear below.
-        inz.ScaleTransform(1, -1)
+        RitumenGraphics.ScaleTransform(1, -1)
 
         fontSize = 250
         If ma.mh.scaleFactor > 0.04 Then fontSize = CInt(Math.Max(1, Fix(fontSize * 0.04 / ma.mh.scaleFactor)))
@@ -125,10 +125,10 @@ Partial Public Class maincad
         '孫②高さ文字
         If bottomY + sideMargin < 0 And topY - topMargin > 0 Then
             text = ma.ml.ouh()
-            textSize = inz.MeasureString(text, fnt, 3000, strFormat)
+            textSize = RitumenGraphics.MeasureString(text, fnt, 3000, strFormat)
             textX = CSng(leftX + sideMargin - Math.Round(textSize.Width))
             textY = -Math.Round(textSize.Height / 2, 0)
-            inz.DrawString(text, fnt, Brushes.Red, textX, textY)
+            RitumenGraphics.DrawString(text, fnt, Brushes.Red, textX, textY)
         End If
 
         If Not ma.mh.DXF_HyojiChk Then
@@ -145,58 +145,58 @@ Partial Public Class maincad
                     (ma.mh.NanameSinData(ma.mh.NTori, 0) = 3) Then
                     text = ma.ml.nrk()
                 End If
-                textSize = inz.MeasureString(text, fnt, 3000, strFormat)
+                textSize = RitumenGraphics.MeasureString(text, fnt, 3000, strFormat)
                 textX = CSng(-Math.Round(textSize.Width / 2, 0))
                 ' This puts the text 3 screen pixels below the frame's bottom edge.
                 textY = CSng(-bottomY - sideMargin + Int(3.0# / ma.mh.scaleFactor))
-                inz.DrawString(text, fnt, Brushes.Red, textX, textY)
+                RitumenGraphics.DrawString(text, fnt, Brushes.Red, textX, textY)
             End If
 
             text = ma.ml.oui()
-            textSize = inz.MeasureString(text, fnt, 3000, strFormat)
+            textSize = RitumenGraphics.MeasureString(text, fnt, 3000, strFormat)
             textX = CSng(leftX + sideMargin - Math.Round(textSize.Width))
             ' The labels sit at world heights 500, 3300, 6300 and 9300. ouj is always the topmost
             ' one.
             textY = CSng(-Math.Round(textSize.Height / 2, 0) - 500)
-            inz.DrawString(text, fnt, Brushes.Black, textX, textY)
+            RitumenGraphics.DrawString(text, fnt, Brushes.Black, textX, textY)
 
             If ma.mh.Kaidate = 0 Then
 
                 text = ma.ml.ouj()
-                textSize = inz.MeasureString(text, fnt, 3000, strFormat)
+                textSize = RitumenGraphics.MeasureString(text, fnt, 3000, strFormat)
                 textX = CSng(leftX + sideMargin - Math.Round(textSize.Width))
                 textY = CSng(-Math.Round(textSize.Height / 2, 0) - 3300)
-                inz.DrawString(text, fnt, Brushes.Black, textX, textY)
+                RitumenGraphics.DrawString(text, fnt, Brushes.Black, textX, textY)
 
             Else
 
                 text = ma.ml.ouk()
-                textSize = inz.MeasureString(text, fnt, 3000, strFormat)
+                textSize = RitumenGraphics.MeasureString(text, fnt, 3000, strFormat)
                 textX = CSng(leftX + sideMargin - Math.Round(textSize.Width))
                 textY = CSng(-Math.Round(textSize.Height / 2, 0) - 3300)
-                inz.DrawString(text, fnt, Brushes.Black, textX, textY)
+                RitumenGraphics.DrawString(text, fnt, Brushes.Black, textX, textY)
 
                 If ma.mh.Kaidate = 1 Then
 
                     text = ma.ml.ouj()
-                    textSize = inz.MeasureString(text, fnt, 3000, strFormat)
+                    textSize = RitumenGraphics.MeasureString(text, fnt, 3000, strFormat)
                     textX = CSng(leftX + sideMargin - Math.Round(textSize.Width))
                     textY = CSng(-Math.Round(textSize.Height / 2, 0) - 6300)
-                    inz.DrawString(text, fnt, Brushes.Black, textX, textY)
+                    RitumenGraphics.DrawString(text, fnt, Brushes.Black, textX, textY)
 
                 Else
 
                     text = ma.ml.oul()   '２層目床高さ
-                    textSize = inz.MeasureString(text, fnt, 3000, strFormat)
+                    textSize = RitumenGraphics.MeasureString(text, fnt, 3000, strFormat)
                     textX = CSng(leftX + sideMargin - Math.Round(textSize.Width))
                     textY = CSng(-Math.Round(textSize.Height / 2) - 6300)
-                    inz.DrawString(text, fnt, Brushes.Black, textX, textY)
+                    RitumenGraphics.DrawString(text, fnt, Brushes.Black, textX, textY)
 
                     text = ma.ml.ouj()
-                    textSize = inz.MeasureString(text, fnt, 3000, strFormat)
+                    textSize = RitumenGraphics.MeasureString(text, fnt, 3000, strFormat)
                     textX = CSng(leftX + sideMargin - Math.Round(textSize.Width))
                     textY = CSng(-Math.Round(textSize.Height / 2) - 9300)
-                    inz.DrawString(text, fnt, Brushes.Black, textX, textY)
+                    RitumenGraphics.DrawString(text, fnt, Brushes.Black, textX, textY)
                 End If
             End If
         End If
@@ -263,15 +263,15 @@ Partial Public Class maincad
 L0:
 L1:
 
-            textSize = inz.MeasureString(text, fnt, 10000, strFormat)
+            textSize = RitumenGraphics.MeasureString(text, fnt, 10000, strFormat)
             ' The summary starts 1000 units right of the frame's left edge, at world Y -600.
             textX = CSng(leftX + sideMargin + 1000)
             textY = 600
-            inz.DrawString(text, fnt, greenBrush, textX, textY)
+            RitumenGraphics.DrawString(text, fnt, greenBrush, textX, textY)
 
             ' This undoes the flip from before the text, as is done again before the end of the
             ' method.
-            inz.ScaleTransform(1, -1)
+            RitumenGraphics.ScaleTransform(1, -1)
 
             greenBrush.Dispose()
             If fnt IsNot Nothing Then fnt.Dispose()
@@ -295,23 +295,23 @@ L1:
             If 0 - gridPos < leftX + sideMargin And gridPos > rightX - sideMargin Then Exit For
             If gridPos < rightX - sideMargin And gridPos > leftX + sideMargin Then
                 text = gridPos
-                textSize = inz.MeasureString(text, fnt, 4000, strFormat)
+                textSize = RitumenGraphics.MeasureString(text, fnt, 4000, strFormat)
                 textX = CSng(gridPos - Math.Round(textSize.Width / 2, 0))
                 textY = CSng(0 - bottomY - sideMargin + Int(3.0# / ma.mh.scaleFactor))
-                inz.DrawString(text, fnt, Brushes.Black, textX, textY)
+                RitumenGraphics.DrawString(text, fnt, Brushes.Black, textX, textY)
             End If
 
             If 0 - gridPos > leftX + sideMargin And 0 - gridPos < rightX - sideMargin Then
                 ' Mirrored labels left of zero get the kfs() prefix.
                 text = ma.ml.kfs() & gridPos
-                textSize = inz.MeasureString(text, fnt, 4000, strFormat)
+                textSize = RitumenGraphics.MeasureString(text, fnt, 4000, strFormat)
                 textX = CSng(0 - gridPos - Math.Round(textSize.Width / 2, 0))
                 textY = CSng(0 - bottomY - sideMargin + Int(3.0# / ma.mh.scaleFactor))
-                inz.DrawString(text, fnt, Brushes.Black, textX, textY)
+                RitumenGraphics.DrawString(text, fnt, Brushes.Black, textX, textY)
             End If
         Next
 
-        inz.ScaleTransform(1, -1)
+        RitumenGraphics.ScaleTransform(1, -1)
 
         If fnt IsNot Nothing Then fnt.Dispose()
         gridPen.Dispose()

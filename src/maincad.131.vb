@@ -7,9 +7,9 @@ Partial Public Class maincad
 
     ''' <summary>
     ''' Measures the spans along the grid line chosen by JikuHyoji with YTori or XTori, for column 8
-    ''' values 1, 2 and 3. It then draws wall and beam boxes and the grid labels on inz.
+    ''' values 1, 2 and 3. It then draws wall and beam boxes and the grid labels on RitumenGraphics.
     ''' </summary>
-    Private Sub tct()
+    Private Sub DrawJikugumiXYLine()
         Dim rct As Rectangle
         Dim dmx1, dmy1, dmx2, dmy2, dmx3, dmy3, dmx4, dmy4, bunbo, sgosa As Double
         Dim fnt1 As Font
@@ -431,10 +431,10 @@ Partial Public Class maincad
                             rct.Y = 400
                             rct.Width = Fix(Math.Abs(Val(ma.mh.CadData(mjt, 3)) + 50 - Val(ma.mh.CadData(mjt, 1) - 50)))
                             rct.Height = 100
-                            inz.DrawRectangle(pen1, rct)
+                            RitumenGraphics.DrawRectangle(pen1, rct)
                             rct.Y = 300 * 10
                             rct.Height = 300
-                            inz.DrawRectangle(pen1, rct)
+                            RitumenGraphics.DrawRectangle(pen1, rct)
                             ' At most 11 spans are recorded, as iih runs from 1 to 11. Further
                             ' elements are still drawn but not stored.
                             If iih <= 10 Then
@@ -458,14 +458,14 @@ Partial Public Class maincad
                     rct.Y = 400
                     rct.Width = Fix(Math.Abs((ma.mh.XWidth0(1) + 50) - (ma.mh.XWidth0(0) - 50)))
                     rct.Height = 100
-                    inz.DrawRectangle(pen1, rct)
+                    RitumenGraphics.DrawRectangle(pen1, rct)
                 End If
                 If ma.mh.XWidth1(0) <> ma.mh.XWidth1(1) Then
                     rct.X = Fix(ma.mh.XWidth1(0) - 50)
                     rct.Width = Fix(Math.Abs((ma.mh.XWidth1(1) + 50) - (ma.mh.XWidth1(0) - 50)))
                     rct.Y = 300 * 10
                     rct.Height = 300
-                    inz.DrawRectangle(pen1, rct)
+                    RitumenGraphics.DrawRectangle(pen1, rct)
                 End If
             End If
         ElseIf ma.mh.JikuHyoji = 2 Then
@@ -481,10 +481,10 @@ Partial Public Class maincad
                             rct.Y = 400
                             rct.Width = Fix(Math.Abs(Val(ma.mh.CadData(mjt, 4)) + 50 - (Val(ma.mh.CadData(mjt, 2)) - 50)))
                             rct.Height = 100
-                            inz.DrawRectangle(pen1, rct)
+                            RitumenGraphics.DrawRectangle(pen1, rct)
                             rct.Y = 300 * 10
                             rct.Height = 300
-                            inz.DrawRectangle(pen1, rct)
+                            RitumenGraphics.DrawRectangle(pen1, rct)
                             If iih <= 10 Then
                                 iih = iih + 1
                                 iid(iih) = Val(ma.mh.CadData(mjt, 2))
@@ -503,14 +503,14 @@ Partial Public Class maincad
                     rct.Y = 400
                     rct.Width = Fix(Math.Abs((ma.mh.YWidth0(1) + 50) - (ma.mh.YWidth0(0) - 50)))
                     rct.Height = 100
-                    inz.DrawRectangle(pen1, rct)
+                    RitumenGraphics.DrawRectangle(pen1, rct)
                 End If
                 If ma.mh.YWidth1(0) <> ma.mh.YWidth1(1) Then
                     rct.X = Fix(ma.mh.YWidth1(0) - 50)
                     rct.Width = Fix(Math.Abs((ma.mh.YWidth1(1) + 50) - (ma.mh.YWidth1(0) - 50)))
                     rct.Y = 300 * 10
                     rct.Height = 300
-                    inz.DrawRectangle(pen1, rct)
+                    RitumenGraphics.DrawRectangle(pen1, rct)
                 End If
             End If
         End If
@@ -538,7 +538,7 @@ Partial Public Class maincad
                             rct.Y = 300 * 20
                             rct.Width = Fix(Math.Abs(Val(ma.mh.CadData(mjt, 3)) + 50 - (Val(ma.mh.CadData(mjt, 1)) - 50)))
                             rct.Height = 300
-                            inz.DrawRectangle(pen1, rct)
+                            RitumenGraphics.DrawRectangle(pen1, rct)
                             ' Limited to 11 recorded spans, like iih above.
                             If iii <= 10 Then
                                 iii = iii + 1
@@ -561,7 +561,7 @@ Partial Public Class maincad
                     rct.Y = 300 * 20
                     rct.Width = Fix(Math.Abs((ma.mh.XWidth2(1) + 50) - (ma.mh.XWidth2(0) - 50)))
                     rct.Height = 300
-                    inz.DrawRectangle(pen1, rct)
+                    RitumenGraphics.DrawRectangle(pen1, rct)
                 End If
             End If
         ElseIf ma.mh.JikuHyoji = 2 Then
@@ -577,7 +577,7 @@ Partial Public Class maincad
                             rct.Y = 300 * 20
                             rct.Width = Fix(Math.Abs(Val(ma.mh.CadData(mjt, 4)) + 50 - (Val(ma.mh.CadData(mjt, 2)) - 50)))
                             rct.Height = 300
-                            inz.DrawRectangle(pen1, rct)
+                            RitumenGraphics.DrawRectangle(pen1, rct)
                             If iii <= 10 Then
                                 iii = iii + 1
                                 iif(iii) = Val(ma.mh.CadData(mjt, 2))
@@ -597,7 +597,7 @@ Partial Public Class maincad
                     rct.Y = 300 * 20
                     rct.Width = Fix(Math.Abs((ma.mh.YWidth2(1) + 50) - (ma.mh.YWidth2(0) - 50)))
                     rct.Height = 300
-                    inz.DrawRectangle(pen1, rct)
+                    RitumenGraphics.DrawRectangle(pen1, rct)
                 End If
             End If
         End If
@@ -611,12 +611,12 @@ Partial Public Class maincad
         stf = New StringFormat()
         sbr1 = New SolidBrush(ColorTranslator.FromOle(RGB(0, 125, 0)))
 
-        ' iog is the board width in drawing units, and hbs1 is its left edge shifted by GentenX
-        ' board widths. Example: width 800 and scaleFactor 0.1 give iog 8000, and GentenX 0.25
+        ' RitumenViewWidth is the board width in drawing units, and hbs1 is its left edge shifted by GentenX
+        ' board widths. Example: width 800 and scaleFactor 0.1 give RitumenViewWidth 8000, and GentenX 0.25
         ' gives hbs1 = -4000 - 2000 = -6000.
-        iog = Int(sub_bord.Width / ma.mh.scaleFactor)
-        hbs1 = Int(-(iog) / 2 - iog * ma.mh.GentenX)
-        hbs2 = Int(iog / 2 - iog * ma.mh.GentenX)
+        RitumenViewWidth = Int(sub_bord.Width / ma.mh.scaleFactor)
+        hbs1 = Int(-(RitumenViewWidth) / 2 - RitumenViewWidth * ma.mh.GentenX)
+        hbs2 = Int(RitumenViewWidth / 2 - RitumenViewWidth * ma.mh.GentenX)
         If ma.mh.JikuHyoji = 1 Then
             If (任意軸名ToolStripMenuItem.Checked) Then                  ' 任意軸名
                 ' When the custom name equals ma.ml.kfb(), only the ma.ml.ς() suffix is shown.
@@ -668,14 +668,14 @@ Partial Public Class maincad
         End If
         ' Flipping y lets the text draw upright. The second ScaleTransform undoes it, so the two
         ' calls must stay paired around each DrawString.
-        inz.ScaleTransform(1, -1)                                                                           ' 軸名表示 0323
-        tsz = inz.MeasureString(msg, fnt1, 5000, stf)
+        RitumenGraphics.ScaleTransform(1, -1)                                                                           ' 軸名表示 0323
+        tsz = RitumenGraphics.MeasureString(msg, fnt1, 5000, stf)
         ' The title starts 30 / scaleFactor inside the left edge. vt is 3 / scaleFactor, for
         ' example 30 at scaleFactor 0.1.
         ht = hbs1 + 30 / ma.mh.scaleFactor
         vt = 300 / 100 / ma.mh.scaleFactor
-        inz.DrawString(msg, fnt1, sbr1, ht, vt)
-        inz.ScaleTransform(1, -1)
+        RitumenGraphics.DrawString(msg, fnt1, sbr1, ht, vt)
+        RitumenGraphics.ScaleTransform(1, -1)
         fontsize = 10 / ma.mh.scaleFactor                  ' スケールに合わせた文字サイズ
         fnt1.Dispose()
         fnt1 = New Font(ma.ml.kty(), fontsize, FontStyle.Bold)
@@ -716,14 +716,14 @@ Partial Public Class maincad
                         sbr1.Dispose()
                         sbr1 = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
                     End If
-                    inz.ScaleTransform(1, -1)                                                                           ' 軸名表示 0323
-                    tsz = inz.MeasureString(msg, fnt1, 5000, stf)
+                    RitumenGraphics.ScaleTransform(1, -1)                                                                           ' 軸名表示 0323
+                    tsz = RitumenGraphics.MeasureString(msg, fnt1, 5000, stf)
                     ' Centres the label 30 units right of the grid line. For example, x 2000 with
                     ' a label 400 wide gives ht = 2000 + 30 - 200 = 1830.
                     ht = Math.Round(Val(ma.mh.SinData(mjt, 1)) + 30 - tsz.Width / 2, 0)
                     vt = Int(300 / 100 / ma.mh.scaleFactor)
-                    inz.DrawString(msg, fnt1, sbr1, ht, vt)
-                    inz.ScaleTransform(1, -1)
+                    RitumenGraphics.DrawString(msg, fnt1, sbr1, ht, vt)
+                    RitumenGraphics.ScaleTransform(1, -1)
                 End If
             Next
         ElseIf ma.mh.JikuHyoji = 2 Then
@@ -758,13 +758,13 @@ Partial Public Class maincad
                         sbr1.Dispose()
                         sbr1 = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
                     End If
-                    inz.ScaleTransform(1, -1)                                                                           ' 軸名表示 0323
-                    tsz = inz.MeasureString(msg, fnt1, 5000, stf)
+                    RitumenGraphics.ScaleTransform(1, -1)                                                                           ' 軸名表示 0323
+                    tsz = RitumenGraphics.MeasureString(msg, fnt1, 5000, stf)
                     ' Same centring as the other branch, but using the grid line's y.
                     ht = Math.Round(Val(ma.mh.SinData(mjt, 2)) + 30 - tsz.Width / 2, 0)
                     vt = Int(300 / 100 / ma.mh.scaleFactor)
-                    inz.DrawString(msg, fnt1, sbr1, ht, vt)
-                    inz.ScaleTransform(1, -1)
+                    RitumenGraphics.DrawString(msg, fnt1, sbr1, ht, vt)
+                    RitumenGraphics.ScaleTransform(1, -1)
                 End If
             Next
         End If

@@ -14,7 +14,7 @@ Partial Public Class maincad
     ''' Draws one slanted wall line: red frames around its wall openings, then a heading and a label
     ''' for each crossing grid axis.
     ''' </summary>
-    Private Sub tcu()
+    Private Sub DrawJikugumiNanameLine()
 
         Dim aka_p As New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
         Dim h_font As Font
@@ -203,11 +203,11 @@ Partial Public Class maincad
         drawFormat = New StringFormat
         myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(0, 125, 0)))
 
-        ' k is the left edge of the visible board in drawing units. With iog 1000 and GentenX 0, k
+        ' k is the left edge of the visible board in drawing units. With RitumenViewWidth 1000 and GentenX 0, k
         ' is -500.
-        iog = Int(sub_bord.Width / scaleFactor)
-        k = Int(-iog / 2 - iog * GentenX)
-        t = Int(iog / 2 - iog * GentenX)
+        RitumenViewWidth = Int(sub_bord.Width / scaleFactor)
+        k = Int(-RitumenViewWidth / 2 - RitumenViewWidth * GentenX)
+        t = Int(RitumenViewWidth / 2 - RitumenViewWidth * GentenX)
 
         Const wFlipY As Integer = -1            'ミラーした文字反転
 

@@ -1,7 +1,7 @@
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
-    Private Sub tcx()
+    Private Sub RecalcJunKabeBairitu()
         Dim ci As Integer = 0
         Dim CadCounter As Integer = 1
 

@@ -8,7 +8,7 @@ Imports Microsoft.VisualBasic.PowerPacks
 
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
-    Private ioa As Graphics
+    Private ShigutiGraphics As Graphics
 
     ''' <summary>
     ''' Draws the check sheet onto a new bitmap in ShigutiSubBord. The first table shows
@@ -17,7 +17,7 @@ Partial Public Class maincad
     ''' 13. Reads mh, ml and the axis-name menu items, and changes mh.JikumeiHoko, JikumeiSuji and
     ''' JikuNameHen as a side effect.
     ''' </summary>
-    Private Sub tdb()
+    Private Sub DrawShigutiCheckSheet()
         Dim kara As Integer = 0
         Dim kabe1 As Integer = 0
         Dim kabe As Integer = 0
@@ -76,8 +76,8 @@ Partial Public Class maincad
         ShigutiSubBord.Image = canvas
         If oldImage IsNot Nothing Then oldImage.Dispose()
 
-        ioa = Graphics.FromImage(ShigutiSubBord.Image)
-        ioa.TextRenderingHint = System.Drawing.Text.TextRenderingHint.AntiAliasGridFit
+        ShigutiGraphics = Graphics.FromImage(ShigutiSubBord.Image)
+        ShigutiGraphics.TextRenderingHint = System.Drawing.Text.TextRenderingHint.AntiAliasGridFit
 
 
         ' The title is ml.oro() for the single-table modes and ml.orp() for all others. JikuHyoji
@@ -105,10 +105,10 @@ Partial Public Class maincad
         ' midasi keeps the chosen title so the closing note can pick its NchiHosei entry by
         ' comparing against ml.orp and ml.oro.
         Dim midasi As String = bar
-        sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+        sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
         X1 = 17
         Y1 = Y0
-        ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+        ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
 
 
         ' Columns are shaded here only in the ml.orp() case, for columns where
@@ -135,7 +135,7 @@ Partial Public Class maincad
                         rect1.Y = Y0 + 17
                         rect1.Width = 40
                         rect1.Height = 160
-                        ioa.FillRectangle(brus, rect1)
+                        ShigutiGraphics.FillRectangle(brus, rect1)
                     End If
                 Next
             End If
@@ -151,18 +151,18 @@ Partial Public Class maincad
         ' whole table.
         Y2 = Y0
         ' Horizontal lines run from x = 10 to the right edge of the last column, 100 + count * 40.
-        ioa.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
+        ShigutiGraphics.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
 
         '***********************************************************************************************
         '***********************************************************************************************
         Y0 = Y0 + 10
         bar = ml.orq()
-        sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+        sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
         X1 = 17
         ' Labels are vertically centred on Y0. Int truncates, so a height of 12.5 moves the text
         ' up 6 px.
         Y1 = Y0 - Int(sizef1.Height / 2)
-        ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+        ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
 
         If mh.KenkokuSetugoCount <> 0 Then
             ' barType tells Jmp which array holds the column-8 value: 1 for KenkokuSetugo1, 2 for
@@ -348,7 +348,7 @@ Partial Public Class maincad
                     End If
                 End If
 
-                sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+                sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
                 ' Column hosain spans x = 100 + (hosain - 1) * 40 to 100 + hosain * 40.
                 ' Subtracting (width + 40) / 2 from the right edge centres the text. Example:
                 ' hosain = 3 and width 16 give 220 - 28 = 192, which is the centre 200 minus half
@@ -356,7 +356,7 @@ Partial Public Class maincad
                 X1 = (hosain * 40 + 100)
                 X1 = X1 - Int(sizef1.Width + 40) / 2
                 Y1 = Y0 - Int(sizef1.Height / 2)
-                ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+                ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
 
 Jmp:
 
@@ -366,25 +366,25 @@ Jmp:
                     If mh.KenkokuSetugo1(hosain, 8) = 0.8 Then
                         '取合い
                         bar = ml.kjb
-                        sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+                        sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
                         X1 = (hosain * 40 + 100)
                         X1 = X1 - Int(sizef1.Width + 40) / 2
                         ' The text goes 20 px above the name row's centre (31 - 20 = 11). That
                         ' puts it in the band between the title and the top line, above that
                         ' column's axis name.
                         Y1 = Y0 - 20 - Int(sizef1.Height / 2)
-                        ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+                        ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
                     End If
 
                 ElseIf barType = 2 Then
                     If mh.KenkokuSetugo2(hosain, 8) = 0.8 Then
                         '取合い
                         bar = ml.kjb
-                        sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+                        sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
                         X1 = (hosain * 40 + 100)
                         X1 = X1 - Int(sizef1.Width + 40) / 2
                         Y1 = Y0 - 20 - Int(sizef1.Height / 2)
-                        ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+                        ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
                     End If
 
                 End If
@@ -395,7 +395,7 @@ JmpE:
         End If
 
         Y0 = Y0 + 10
-        ioa.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
+        ShigutiGraphics.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
 
         '***********************************************************************************************************************
         '***********************************************************************************************************************
@@ -413,10 +413,10 @@ JmpE:
             bar = ml.ors
         End If
 
-        sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+        sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
         X1 = 17
         Y1 = Y0 - Int(sizef1.Height / 2)
-        ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+        ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
         If mh.KenkokuSetugoCount <> 0 Then
             For hosain = 1 To mh.KenkokuSetugoCount
                 msgs = ""
@@ -453,27 +453,27 @@ JmpE:
                     End If
                 End If
 
-                sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+                sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
                 ' Numbers are right-aligned, ending on the column's right edge at 100 + hosain *
                 ' 40.
                 X1 = (hosain * 40 + 100) - sizef1.Width
                 Y1 = Y0 - Int(sizef1.Height / 2)
-                ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+                ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
 Jmp0:
             Next hosain
         End If
 
         Y0 = Y0 + 10
-        ioa.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
+        ShigutiGraphics.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
 
         '************************************************************************************************************************
         '************************************************************************************************************************
         Y0 = Y0 + 10
         bar = ml.ort
-        sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+        sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
         X1 = 17
         Y1 = Y0 - Int(sizef1.Height / 2)
-        ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+        ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
         If mh.KenkokuSetugoCount <> 0 Then
             For hosain = 1 To mh.KenkokuSetugoCount
                 msgs = ""
@@ -510,16 +510,16 @@ Jmp0:
                     End If
                 End If
 
-                sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+                sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
                 X1 = (hosain * 40 + 100) - sizef1.Width
                 Y1 = Y0 - Int(sizef1.Height / 2)
-                ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+                ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
 Jmp1:
             Next hosain
         End If
 
         Y0 = Y0 + 10
-        ioa.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
+        ShigutiGraphics.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
 
         '*****************************************************************************************************************************
         '*****************************************************************************************************************************
@@ -533,10 +533,10 @@ Jmp1:
             bar = ml.orv
         End If
 
-        sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+        sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
         X1 = 17
         Y1 = Y0 - Int(sizef1.Height / 2)
-        ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+        ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
         If mh.KenkokuSetugoCount <> 0 Then
             For hosain = 1 To mh.KenkokuSetugoCount
                 msgs = ""
@@ -573,16 +573,16 @@ Jmp1:
                     End If
                 End If
 
-                sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+                sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
                 X1 = (hosain * 40 + 100) - sizef1.Width
                 Y1 = Y0 - Int(sizef1.Height / 2)
-                ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+                ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
 Jmp2:
             Next hosain
         End If
 
         Y0 = Y0 + 10
-        ioa.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
+        ShigutiGraphics.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
 
         '**************************************************************************************************************************
         '**************************************************************************************************************************
@@ -596,10 +596,10 @@ Jmp2:
             bar = ml.orx
         End If
 
-        sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+        sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
         X1 = 17
         Y1 = Y0 - Int(sizef1.Height / 2)
-        ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+        ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
         If mh.KenkokuSetugoCount <> 0 Then
             For hosain = 1 To mh.KenkokuSetugoCount
                 msgs = ""
@@ -636,17 +636,17 @@ Jmp2:
                     End If
                 End If
 
-                sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+                sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
                 X1 = (hosain * 40 + 100) - sizef1.Width
                 Y1 = Y0 - Int(sizef1.Height / 2)
-                ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+                ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
 Jmp3:
             Next hosain
 
         End If
 
         Y0 = Y0 + 10
-        ioa.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
+        ShigutiGraphics.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
 
         '*******************************************************************************************************************************
         '*******************************************************************************************************************************
@@ -660,10 +660,10 @@ Jmp3:
             bar = ml.orz
         End If
 
-        sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+        sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
         X1 = 17
         Y1 = Y0 - Int(sizef1.Height / 2)
-        ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+        ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
         If mh.KenkokuSetugoCount <> 0 Then
             For hosain = 1 To mh.KenkokuSetugoCount
                 msgs = ""
@@ -700,25 +700,25 @@ Jmp3:
                     End If
                 End If
 
-                sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+                sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
                 X1 = (hosain * 40 + 100) - sizef1.Width
                 Y1 = Y0 - Int(sizef1.Height / 2)
-                ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+                ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
 Jmp4:
             Next hosain
         End If
 
         Y0 = Y0 + 10
-        ioa.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
+        ShigutiGraphics.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
 
         '**************************************************************************************************************************
         '**************************************************************************************************************************
         Y0 = Y0 + 10
         bar = ml.osa
-        sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+        sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
         X1 = 17
         Y1 = Y0 - Int(sizef1.Height / 2)
-        ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+        ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
         If mh.KenkokuSetugoCount <> 0 Then
             For hosain = 1 To mh.KenkokuSetugoCount
                 msgs = ""
@@ -740,7 +740,7 @@ Jmp4:
                         ' edge by the width of that suffix, which is not drawn. Keep the measure
                         ' and the reset together when editing.
                         bar = Format(mh.KenkokuSetugo1(hosain, 12), ml.җ) & ml.luy
-                        sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+                        sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
                         X1 = (hosain * 40 + 100) - sizef1.Width
                         Y1 = Y0 - Int(sizef1.Height / 2)
                         bar = Format(mh.KenkokuSetugo1(hosain, 12), ml.җ)
@@ -751,7 +751,7 @@ Jmp4:
                     'Y方向通り・通り芯/上階
                     If msgt = ml.lnv Then
                         bar = Format(mh.KenkokuSetugo1(hosain, 12), ml.җ) & ml.luy
-                        sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+                        sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
                         X1 = (hosain * 40 + 100) - sizef1.Width
                         Y1 = Y0 - Int(sizef1.Height / 2)
                         bar = Format(mh.KenkokuSetugo1(hosain, 12), ml.җ)
@@ -762,7 +762,7 @@ Jmp4:
                     '間柱
                     If msgs = ml.lnv Then
                         bar = Format(mh.KenkokuSetugo2(hosain, 12), ml.җ) & ml.luy
-                        sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+                        sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
                         X1 = (hosain * 40 + 100) - sizef1.Width
                         Y1 = Y0 - Int(sizef1.Height / 2)
                         bar = Format(mh.KenkokuSetugo2(hosain, 12), ml.җ)
@@ -771,23 +771,23 @@ Jmp4:
                     End If
                 End If
 
-                ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+                ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
 jmp6:
             Next hosain
         End If
 
         Y0 = Y0 + 10
-        ioa.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
+        ShigutiGraphics.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
 
 
         '**************************************************************************************************************************
         '**************************************************************************************************************************
         Y0 = Y0 + 10
         bar = ml.osb
-        sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+        sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
         X1 = 17
         Y1 = Y0 - Int(sizef1.Height / 2)
-        ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+        ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
         If mh.KenkokuSetugoCount <> 0 Then
             For hosain = 1 To mh.KenkokuSetugoCount
                 msgs = ""
@@ -807,29 +807,29 @@ jmp6:
                         ' Column 13 is drawn as stored text, centred and not formatted. The same
                         ' entry is ranked against KanaITIRAN in the second table's last row.
                         bar = mh.KenkokuSetugo1(hosain, 13)
-                        sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+                        sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
                         X1 = (hosain * 40 + 100) - (Int(sizef1.Width + 40) / 2)
                         Y1 = Y0 - Int(sizef1.Height / 2)
-                        ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+                        ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
                     End If
                 ElseIf ((mh.JikuHyoji = 2 And mh.HariYWidth2 = 0) Or (mh.JikuHyoji = 3 And mh.NanameSinData(mh.NTori, 0) = 4)) And mh.YWidth2(0) = mh.YWidth2(1) Then
                     'Y方向通り・通り芯/上階
                     If msgt = ml.lnv Then
                         bar = mh.KenkokuSetugo1(hosain, 13)
-                        sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+                        sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
                         X1 = (hosain * 40 + 100) - (Int(sizef1.Width + 40) / 2)
                         Y1 = Y0 - Int(sizef1.Height / 2)
-                        ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+                        ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
                     End If
 
                 Else
                     '間柱
                     If msgs = ml.lnv Then
                         bar = mh.KenkokuSetugo2(hosain, 13)
-                        sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+                        sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
                         X1 = (hosain * 40 + 100) - (Int(sizef1.Width + 40) / 2)
                         Y1 = Y0 - Int(sizef1.Height / 2)
-                        ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+                        ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
                     End If
 
                 End If
@@ -839,16 +839,16 @@ jmp6:
         End If
 
         Y0 = Y0 + 10
-        ioa.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
+        ShigutiGraphics.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
 
         '**************************************************************************************************************************
         '**************************************************************************************************************************
-        ioa.DrawLine(Pens.Black, 10, Y2, 10, Y0)
-        ioa.DrawLine(Pens.Black, 100, Y2, 100, Y0)
+        ShigutiGraphics.DrawLine(Pens.Black, 10, Y2, 10, Y0)
+        ShigutiGraphics.DrawLine(Pens.Black, 100, Y2, 100, Y0)
 
         'X方向間柱
         For hosain = 1 To mh.KenkokuSetugoCount
-            ioa.DrawLine(Pens.Black, 100 + (hosain * 40), Y2, 100 + (hosain * 40), Y0)
+            ShigutiGraphics.DrawLine(Pens.Black, 100 + (hosain * 40), Y2, 100 + (hosain * 40), Y0)
         Next hosain
 
         ' The closing note uses NchiHosei(2) under ml.orp, and NchiHosei(0) or (1) under ml.oro
@@ -877,11 +877,11 @@ jmp6:
             End If
         End If
 
-        sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+        sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
         X1 = 17
         ' The note sits 5 px under the bottom line, at 186 for a single table starting at 4.
         Y1 = Y0 + 5
-        ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+        ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
 Jmp7:
 
 
@@ -914,7 +914,7 @@ Jmp7:
                     rect1.Y = Y0 + 47
                     rect1.Width = 40
                     rect1.Height = 220
-                    ioa.FillRectangle(brus, rect1)
+                    ShigutiGraphics.FillRectangle(brus, rect1)
                 End If
 
             Next hosain
@@ -923,24 +923,24 @@ Jmp7:
         ' The second table's title is always ml.oro, without the mode test used for the first
         ' table.
         bar = ml.oro
-        sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+        sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
         X1 = 17
         Y1 = Y0
-        ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+        ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
 
 
         Y0 = Y0 + 17
         Y2 = Y0
-        ioa.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
+        ShigutiGraphics.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
 
         '***********************************************************************************************
         '***********************************************************************************************
         Y0 = Y0 + 10
         bar = ml.orq()
-        sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+        sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
         X1 = 17
         Y1 = Y0 - Int(sizef1.Height / 2)
-        ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+        ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
         If mh.KenkokuSetugoCount <> 0 Then
             'X方向間柱
             For hosain = 1 To mh.KenkokuSetugoCount
@@ -1012,10 +1012,10 @@ Jmp7:
                     GoTo Jmp20e
                 End If
 
-                sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+                sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
                 X1 = (hosain * 40 + 100) - Int(sizef1.Width + 40) / 2
                 Y1 = Y0 - Int(sizef1.Height / 2)
-                ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+                ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
 
 Jmp20:
 
@@ -1023,11 +1023,11 @@ Jmp20:
                 If mh.KenkokuSetugo1(hosain, 8) = 0.8 Then
                     '取合い
                     bar = ml.kjb
-                    sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+                    sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
                     X1 = (hosain * 40 + 100)
                     X1 = X1 - Int(sizef1.Width + 40) / 2
                     Y1 = Y0 - 20 - Int(sizef1.Height / 2)
-                    ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+                    ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
                 End If
 Jmp20e:
             Next hosain
@@ -1036,17 +1036,17 @@ Jmp20e:
         End If
 
         Y0 = Y0 + 10
-        ioa.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
+        ShigutiGraphics.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
 
         '***********************************************************************************************************************
         '***********************************************************************************************************************
         Y0 = Y0 + 10
         bar = ml.orr
 
-        sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+        sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
         X1 = 17
         Y1 = Y0 - Int(sizef1.Height / 2)
-        ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+        ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
         If mh.KenkokuSetugoCount <> 0 Then
             For hosain = 1 To mh.KenkokuSetugoCount
                 msgt = ""
@@ -1057,10 +1057,10 @@ Jmp20e:
                 If msgt = ml.lnv Then
 
                     bar = Format(mh.KenkokuSetugo1(hosain, 6), ml.kfa)
-                    sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+                    sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
                     X1 = (hosain * 40 + 100) - sizef1.Width
                     Y1 = Y0 - Int(sizef1.Height / 2)
-                    ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+                    ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
 
                 Else
                     GoTo jmp21
@@ -1069,16 +1069,16 @@ jmp21:
             Next hosain
         End If
         Y0 = Y0 + 10
-        ioa.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
+        ShigutiGraphics.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
 
         '************************************************************************************************************************
         '************************************************************************************************************************
         Y0 = Y0 + 10
         bar = ml.ort
-        sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+        sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
         X1 = 17
         Y1 = Y0 - Int(sizef1.Height / 2)
-        ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+        ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
         If mh.KenkokuSetugoCount <> 0 Then
             For hosain = 1 To mh.KenkokuSetugoCount
                 msgt = ""
@@ -1089,10 +1089,10 @@ jmp21:
                 If msgt = ml.lnv Then
 
                     bar = Format(mh.KenkokuSetugo1(hosain, 7), ml.kfa)
-                    sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+                    sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
                     X1 = (hosain * 40 + 100) - sizef1.Width
                     Y1 = Y0 - Int(sizef1.Height / 2)
-                    ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+                    ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
 
                 Else
                     GoTo jmp22
@@ -1102,16 +1102,16 @@ jmp22:
         End If
 
         Y0 = Y0 + 10
-        ioa.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
+        ShigutiGraphics.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
 
         '*****************************************************************************************************************************
         '*****************************************************************************************************************************
         Y0 = Y0 + 10
         bar = ml.oru
-        sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+        sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
         X1 = 17
         Y1 = Y0 - Int(sizef1.Height / 2)
-        ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+        ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
         If mh.KenkokuSetugoCount <> 0 Then
             For hosain = 1 To mh.KenkokuSetugoCount
                 msgt = ""
@@ -1122,10 +1122,10 @@ jmp22:
                 If msgt = ml.lnv Then
 
                     bar = Format(mh.KenkokuSetugo1(hosain, 8), ml.kfa)
-                    sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+                    sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
                     X1 = (hosain * 40 + 100) - sizef1.Width
                     Y1 = Y0 - Int(sizef1.Height / 2)
-                    ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+                    ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
 
                 Else
                     GoTo jmp23
@@ -1134,7 +1134,7 @@ jmp23:
             Next hosain
         End If
         Y0 = Y0 + 10
-        ioa.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
+        ShigutiGraphics.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
 
 
         '**************************************************************************************************************************
@@ -1142,10 +1142,10 @@ jmp23:
         Y0 = Y0 + 10
         bar = ml.orw
 
-        sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+        sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
         X1 = 17
         Y1 = Y0 - Int(sizef1.Height / 2)
-        ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+        ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
         If mh.KenkokuSetugoCount <> 0 Then
             For hosain = 1 To mh.KenkokuSetugoCount
                 msgt = ""
@@ -1156,10 +1156,10 @@ jmp23:
                 If msgt = ml.lnv Then
 
                     bar = Format(mh.KenkokuSetugo1(hosain, 9), ml.kfa)
-                    sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+                    sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
                     X1 = (hosain * 40 + 100) - sizef1.Width
                     Y1 = Y0 - Int(sizef1.Height / 2)
-                    ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+                    ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
 
                 Else
                     GoTo jmp24
@@ -1168,17 +1168,17 @@ jmp24:
             Next hosain
         End If
         Y0 = Y0 + 10
-        ioa.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
+        ShigutiGraphics.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
 
         '*******************************************************************************************************************************
         '*******************************************************************************************************************************
         Y0 = Y0 + 10
         bar = ml.ory
 
-        sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+        sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
         X1 = 17
         Y1 = Y0 - Int(sizef1.Height / 2)
-        ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+        ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
         If mh.KenkokuSetugoCount <> 0 Then
             For hosain = 1 To mh.KenkokuSetugoCount
                 msgt = ""
@@ -1189,10 +1189,10 @@ jmp24:
                 If msgt = ml.lnv Then
 
                     bar = Format(mh.KenkokuSetugo1(hosain, 10), ml.kfa)
-                    sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+                    sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
                     X1 = (hosain * 40 + 100) - sizef1.Width
                     Y1 = Y0 - Int(sizef1.Height / 2)
-                    ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+                    ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
 
                 Else
                     GoTo jmp25
@@ -1202,17 +1202,17 @@ jmp25:
         End If
 
         Y0 = Y0 + 10
-        ioa.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
+        ShigutiGraphics.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
 
         '*************************************************************************************************************************
         '*************************************************************************************************************************
         Y0 = Y0 + 10
         ' The column 11 and column 14 rows appear only in the second table.
         bar = ml.osi
-        sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+        sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
         X1 = 17
         Y1 = Y0 - Int(sizef1.Height / 2)
-        ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+        ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
         If mh.KenkokuSetugoCount <> 0 Then
             For hosain = 1 To mh.KenkokuSetugoCount
                 msgt = ""
@@ -1227,26 +1227,26 @@ jmp25:
 
                 End If
 
-                sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+                sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
                 X1 = (hosain * 40 + 100) - sizef1.Width
                 Y1 = Y0 - Int(sizef1.Height / 2)
-                ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+                ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
 jmp26:
             Next hosain
 
         End If
 
         Y0 = Y0 + 10
-        ioa.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
+        ShigutiGraphics.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
 
         '**************************************************************************************************************************
         '**************************************************************************************************************************
         Y0 = Y0 + 10
         bar = ml.osa
-        sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+        sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
         X1 = 17
         Y1 = Y0 - Int(sizef1.Height / 2)
-        ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+        ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
         If mh.KenkokuSetugoCount <> 0 Then
             For hosain = 1 To mh.KenkokuSetugoCount
                 msgt = ""
@@ -1258,7 +1258,7 @@ jmp26:
                     ' As in the first table, the number is placed as if ml.luy followed it, but it
                     ' is drawn without it.
                     bar = Format(mh.KenkokuSetugo1(hosain, 12), ml.җ) & ml.luy
-                    sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+                    sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
                     X1 = (hosain * 40 + 100) - sizef1.Width
                     Y1 = Y0 - Int(sizef1.Height / 2)
                     bar = Format(mh.KenkokuSetugo1(hosain, 12), ml.җ)
@@ -1266,22 +1266,22 @@ jmp26:
                     GoTo jmp27
                 End If
 
-                ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+                ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
 jmp27:
             Next hosain
         End If
 
         Y0 = Y0 + 10
-        ioa.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
+        ShigutiGraphics.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
 
         '**************************************************************************************************************************
         '**************************************************************************************************************************
         Y0 = Y0 + 10
         bar = ml.osb
-        sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+        sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
         X1 = 17
         Y1 = Y0 - Int(sizef1.Height / 2)
-        ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+        ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
         If mh.KenkokuSetugoCount <> 0 Then
             For hosain = 1 To mh.KenkokuSetugoCount
                 msgt = ""
@@ -1291,10 +1291,10 @@ jmp27:
 
                 If msgt = ml.lnv Then
                     bar = mh.KenkokuSetugo1(hosain, 13)
-                    sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+                    sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
                     X1 = (hosain * 40 + 100) - Int(sizef1.Width + 40) / 2
                     Y1 = Y0 - Int(sizef1.Height / 2)
-                    ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+                    ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
                 Else
                     GoTo jmp28
                 End If
@@ -1303,16 +1303,16 @@ jmp28:
         End If
 
         Y0 = Y0 + 10
-        ioa.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
+        ShigutiGraphics.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
 
         '**************************************************************************************************************************
         '**************************************************************************************************************************
         Y0 = Y0 + 10
         bar = ml.osj
-        sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+        sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
         X1 = 17
         Y1 = Y0 - Int(sizef1.Height / 2)
-        ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+        ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
         If mh.KenkokuSetugoCount <> 0 Then
             For hosain = 1 To mh.KenkokuSetugoCount
                 msgt = ""
@@ -1323,10 +1323,10 @@ jmp28:
                 If msgt = ml.lnv Then
                     ' Column 14 is drawn as stored text, centred like column 13.
                     bar = mh.KenkokuSetugo1(hosain, 14)
-                    sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+                    sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
                     X1 = (hosain * 40 + 100) - Int(sizef1.Width + 40) / 2
                     Y1 = Y0 - Int(sizef1.Height / 2)
-                    ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+                    ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
                 Else
                     GoTo jmp29
                 End If
@@ -1335,15 +1335,15 @@ jmp29:
         End If
 
         Y0 = Y0 + 10
-        ioa.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
+        ShigutiGraphics.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
 
         Y0 = Y0 + 10
         ' The comparison row's label starts at x = 10, not 17 like the other labels.
         bar = ml.osk
-        sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+        sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
         X1 = 10
         Y1 = Y0 - Int(sizef1.Height / 2)
-        ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+        ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
 
         If mh.KenkokuSetugoCount > 0 Then
 
@@ -1397,11 +1397,11 @@ Jmp31:
                         ' The mark is ml.luy followed by the KenkokuSetugo2 column-13 text,
                         ' centred in the column.
                         bar = bar & mh.KenkokuSetugo2(hosain, 13)
-                        sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+                        sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
                         X1 = (hosain * 40 + 100)
                         X1 = X1 - Int(sizef1.Width + 40) / 2
                         Y1 = Y0 - Int(sizef1.Height / 2)
-                        ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+                        ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
                     End If
 
                 End If
@@ -1410,32 +1410,32 @@ Jmp31:
         End If
 
         Y0 = Y0 + 10
-        ioa.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
+        ShigutiGraphics.DrawLine(Pens.Black, 10, Y0, 100 + (mh.KenkokuSetugoCount * 40), Y0)
 
         '**************************************************************************************************************************
         '**************************************************************************************************************************
-        ioa.DrawLine(Pens.Black, 10, Y2, 10, Y0)
-        ioa.DrawLine(Pens.Black, 100, Y2, 100, Y0)
+        ShigutiGraphics.DrawLine(Pens.Black, 10, Y2, 10, Y0)
+        ShigutiGraphics.DrawLine(Pens.Black, 100, Y2, 100, Y0)
 
         'X方向間柱
         For hosain = 1 To mh.KenkokuSetugoCount
             ' The same grid layout as the first table, starting from this table's own Y2.
-            ioa.DrawLine(Pens.Black, 100 + (hosain * 40), Y2, 100 + (hosain * 40), Y0)
+            ShigutiGraphics.DrawLine(Pens.Black, 100 + (hosain * 40), Y2, 100 + (hosain * 40), Y0)
         Next hosain
 
         ' This note always reads NchiHosei(1), whatever the title; a value of 1 draws nothing.
         If Val(mh.NchiHosei(1)) = 1 Then
         Else
             bar = ml.osg & Format(Val(mh.NchiHosei(1)), ml.kfa) & ml.osh
-            sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+            sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
             X1 = 17
             Y1 = Y0 + 5
-            ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+            ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
         End If
 
         If kara = 1 Then
             bar = ml.osl
-            sizef1 = ioa.MeasureString(bar, fonts, 1000, sf)
+            sizef1 = ShigutiGraphics.MeasureString(bar, fonts, 1000, sf)
             X1 = 17
             ' With no NchiHosei note at Y0 + 5, the ml.osl line moves up to Y0 + 10; otherwise it
             ' goes to Y0 + 20, below the note. With the bottom at 448 these give 458 or 468,
@@ -1445,11 +1445,11 @@ Jmp31:
             Else
                 Y1 = Y0 + 20
             End If
-            ioa.DrawString(bar, fonts, Brushes.Black, X1, Y1)
+            ShigutiGraphics.DrawString(bar, fonts, Brushes.Black, X1, Y1)
         End If
 
 JmpEnd:
-        ioa.Dispose()
+        ShigutiGraphics.Dispose()
 JmpFree:
         sf.Dispose()
         fonts.Dispose()

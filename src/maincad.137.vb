@@ -1,33 +1,33 @@
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
-    Private Sub tdc()
+    Private Sub DrawSujikaiMark()
         ' Kaidate 2 draws no marker, and any code not listed below draws nothing either.
         If ma.mh.Kaidate = 2 Then Exit Sub
 
         If ma.mh.SujikaiZusi(0) = 1 Or ma.mh.SujikaiZusi(0) = 5 Or ma.mh.SujikaiZusi(0) = 9 _
             Or ma.mh.SujikaiZusi(0) = 12 Or ma.mh.SujikaiZusi(0) = 14 Or ma.mh.SujikaiZusi(0) = 16 Then
-            tdd()
+            DrawSujikaiMarkForward()
         ElseIf ma.mh.SujikaiZusi(0) = 2 Or ma.mh.SujikaiZusi(0) = 6 Or ma.mh.SujikaiZusi(0) = 10 _
             Or ma.mh.SujikaiZusi(0) = 13 Or ma.mh.SujikaiZusi(0) = 15 Or ma.mh.SujikaiZusi(0) = 17 Then
-            tde()
+            DrawSujikaiMarkReverse()
         ElseIf ma.mh.SujikaiZusi(0) = 3 Or ma.mh.SujikaiZusi(0) = 7 Or ma.mh.SujikaiZusi(0) = 11 _
             Or ma.mh.SujikaiZusi(0) = 18 Then
-            tdf()
+            DrawSujikaiMarkDouble()
         ElseIf ma.mh.SujikaiZusi(0) = 30 Then
             ' Code 30 chooses the routine from element 5 instead, using the same three groups.
             If ma.mh.SujikaiZusi(5) = 1 Or ma.mh.SujikaiZusi(5) = 4 Or ma.mh.SujikaiZusi(5) = 7 Then
-                tdd()
+                DrawSujikaiMarkForward()
             ElseIf ma.mh.SujikaiZusi(5) = 2 Or ma.mh.SujikaiZusi(5) = 5 Or ma.mh.SujikaiZusi(5) = 8 Then
-                tde()
+                DrawSujikaiMarkReverse()
             ElseIf ma.mh.SujikaiZusi(5) = 3 Or ma.mh.SujikaiZusi(5) = 6 Or ma.mh.SujikaiZusi(5) = 9 Then
-                tdf()
+                DrawSujikaiMarkDouble()
             End If
         End If
     End Sub
 
     'ï”†ï¼‘
-    Private Sub tdd()
+    Private Sub DrawSujikaiMarkForward()
         Dim peng As Pen
         Dim tw(4) As Object
         Dim tx(4) As Object
@@ -43,17 +43,17 @@ Partial Public Class maincad
             ' and sits 200 above the apex, so the marker points down.
             s26 = Int((Val(ma.mh.SujikaiZusi(2)) + Val(ma.mh.SujikaiZusi(4))) / 2)
             ta(1) = Int(Val(ma.mh.SujikaiZusi(1)))
-            iny.DrawLine(peng, ta(1), s26, ta(1) - 100, s26 - 200)
-            iny.DrawLine(peng, ta(1), s26, ta(1) + 100, s26 - 200)
-            iny.DrawLine(peng, ta(1) - 100, s26 - 200, ta(1) + 100, s26 - 200)
+            CanvasGraphics.DrawLine(peng, ta(1), s26, ta(1) - 100, s26 - 200)
+            CanvasGraphics.DrawLine(peng, ta(1), s26, ta(1) + 100, s26 - 200)
+            CanvasGraphics.DrawLine(peng, ta(1) - 100, s26 - 200, ta(1) + 100, s26 - 200)
         ElseIf ma.mh.SujikaiZusi(6) = 1 Then
             ' Assumes a horizontal line, with the base 200 to the left, so the marker points
             ' right.
             s26 = Int((Val(ma.mh.SujikaiZusi(1)) + Val(ma.mh.SujikaiZusi(3))) / 2)
             ta(2) = Int(Val(ma.mh.SujikaiZusi(2)))
-            iny.DrawLine(peng, s26, ta(2), s26 - 200, ta(2) + 100)
-            iny.DrawLine(peng, s26, ta(2), s26 - 200, ta(2) - 100)
-            iny.DrawLine(peng, s26 - 200, ta(2) - 100, s26 - 200, ta(2) + 100)
+            CanvasGraphics.DrawLine(peng, s26, ta(2), s26 - 200, ta(2) + 100)
+            CanvasGraphics.DrawLine(peng, s26, ta(2), s26 - 200, ta(2) - 100)
+            CanvasGraphics.DrawLine(peng, s26 - 200, ta(2) - 100, s26 - 200, ta(2) + 100)
         ElseIf ma.mh.SujikaiZusi(6) = 4 Then
             tw(0) = (Val(ma.mh.SujikaiZusi(1)) + Val(ma.mh.SujikaiZusi(3))) / 2
             tx(0) = (Val(ma.mh.SujikaiZusi(2)) + Val(ma.mh.SujikaiZusi(4))) / 2
@@ -71,9 +71,9 @@ Partial Public Class maincad
             tb(0) = Int(tw(0)) : tc(0) = Int(tx(0))
             tb(1) = Int(tw(1)) : tc(1) = Int(tx(1))
             tb(2) = Int(tw(2)) : tc(2) = Int(tx(2))
-            iny.DrawLine(peng, tb(0), tc(0), tb(1), tc(1))
-            iny.DrawLine(peng, tb(0), tc(0), tb(2), tc(2))
-            iny.DrawLine(peng, tb(1), tc(1), tb(2), tc(2))
+            CanvasGraphics.DrawLine(peng, tb(0), tc(0), tb(1), tc(1))
+            CanvasGraphics.DrawLine(peng, tb(0), tc(0), tb(2), tc(2))
+            CanvasGraphics.DrawLine(peng, tb(1), tc(1), tb(2), tc(2))
         ElseIf ma.mh.SujikaiZusi(6) = 3 Then
             tw(0) = (Val(ma.mh.SujikaiZusi(1)) + Val(ma.mh.SujikaiZusi(3))) / 2
             tx(0) = (Val(ma.mh.SujikaiZusi(2)) + Val(ma.mh.SujikaiZusi(4))) / 2
@@ -91,9 +91,9 @@ Partial Public Class maincad
             tb(0) = Int(tw(0)) : tc(0) = Int(tx(0))
             tb(1) = Int(tw(1)) : tc(1) = Int(tx(1))
             tb(2) = Int(tw(2)) : tc(2) = Int(tx(2))
-            iny.DrawLine(peng, tb(0), tc(0), tb(1), tc(1))
-            iny.DrawLine(peng, tb(0), tc(0), tb(2), tc(2))
-            iny.DrawLine(peng, tb(1), tc(1), tb(2), tc(2))
+            CanvasGraphics.DrawLine(peng, tb(0), tc(0), tb(1), tc(1))
+            CanvasGraphics.DrawLine(peng, tb(0), tc(0), tb(2), tc(2))
+            CanvasGraphics.DrawLine(peng, tb(1), tc(1), tb(2), tc(2))
         End If
         peng.Dispose()
 

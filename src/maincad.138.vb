@@ -9,7 +9,7 @@ Imports System.Windows.Forms
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
-    Private Sub tde()
+    Private Sub DrawSujikaiMarkReverse()
         '掛け物シンボルのパスを変更============================================
 
         Dim x1(4), y1(4) As Integer '掛け物座標値格納用
@@ -29,18 +29,18 @@ Partial Public Class maincad
             x(1) = Int(Val(mh.SujikaiZusi(1)))
 
             ' Apex at the midpoint, with a base 200 wide drawn 200 further down the y axis.
-            iny.DrawLine(kakemonoPen, x(1), hx, x(1) - 100, hx + 200)
-            iny.DrawLine(kakemonoPen, x(1), hx, x(1) + 100, hx + 200)
-            iny.DrawLine(kakemonoPen, x(1) - 100, hx + 200, x(1) + 100, hx + 200)
+            CanvasGraphics.DrawLine(kakemonoPen, x(1), hx, x(1) - 100, hx + 200)
+            CanvasGraphics.DrawLine(kakemonoPen, x(1), hx, x(1) + 100, hx + 200)
+            CanvasGraphics.DrawLine(kakemonoPen, x(1) - 100, hx + 200, x(1) + 100, hx + 200)
 
         ElseIf mh.SujikaiZusi(6) = 1 Then
             hy = Int((Val(mh.SujikaiZusi(1)) + Val(mh.SujikaiZusi(3))) / 2)
             ' Only the first endpoint's y is read, so the line is taken as horizontal.
             x(2) = Int(Val(mh.SujikaiZusi(2)))
 
-            iny.DrawLine(kakemonoPen, hy, x(2), hy + 200, x(2) + 100)
-            iny.DrawLine(kakemonoPen, hy, x(2), hy + 200, x(2) - 100)
-            iny.DrawLine(kakemonoPen, hy + 200, x(2) - 100, hy + 200, x(2) + 100)
+            CanvasGraphics.DrawLine(kakemonoPen, hy, x(2), hy + 200, x(2) + 100)
+            CanvasGraphics.DrawLine(kakemonoPen, hy, x(2), hy + 200, x(2) - 100)
+            CanvasGraphics.DrawLine(kakemonoPen, hy + 200, x(2) - 100, hy + 200, x(2) + 100)
 
         ElseIf mh.SujikaiZusi(6) = 4 Then
             Dim C, E, F As Object
@@ -68,9 +68,9 @@ Partial Public Class maincad
             x1(4) = Int(tx1(4))
             y1(4) = Int(ty1(4))
 
-            iny.DrawLine(kakemonoPen, x1(0), y1(0), x1(3), y1(3))
-            iny.DrawLine(kakemonoPen, x1(0), y1(0), x1(4), y1(4))
-            iny.DrawLine(kakemonoPen, x1(3), y1(3), x1(4), y1(4))
+            CanvasGraphics.DrawLine(kakemonoPen, x1(0), y1(0), x1(3), y1(3))
+            CanvasGraphics.DrawLine(kakemonoPen, x1(0), y1(0), x1(4), y1(4))
+            CanvasGraphics.DrawLine(kakemonoPen, x1(3), y1(3), x1(4), y1(4))
 
         ElseIf mh.SujikaiZusi(6) = 3 Then
             Dim C, E, F As Object
@@ -95,13 +95,13 @@ Partial Public Class maincad
             x1(4) = Int(tx1(4))
             y1(4) = Int(ty1(4))
 
-            iny.DrawLine(kakemonoPen, x1(0), y1(0), x1(3), y1(3))
-            iny.DrawLine(kakemonoPen, x1(0), y1(0), x1(4), y1(4))
-            iny.DrawLine(kakemonoPen, x1(3), y1(3), x1(4), y1(4))
+            CanvasGraphics.DrawLine(kakemonoPen, x1(0), y1(0), x1(3), y1(3))
+            CanvasGraphics.DrawLine(kakemonoPen, x1(0), y1(0), x1(4), y1(4))
+            CanvasGraphics.DrawLine(kakemonoPen, x1(3), y1(3), x1(4), y1(4))
         End If
         kakemonoPen.Dispose()
     End Sub
-    Private Sub tdf()
+    Private Sub DrawSujikaiMarkDouble()
         '掛け物シンボルのパスを変更============================================
 
         Dim x1(4), y1(4) As Integer '掛け物座標値格納用
@@ -118,25 +118,25 @@ Partial Public Class maincad
             x(1) = Int(Val(mh.SujikaiZusi(1)))
 
             ' The mirrored triangle, its base 200 on the opposite side of the apex.
-            iny.DrawLine(kakemonoPen, x(1), hx, x(1) - 100, hx - 200)
-            iny.DrawLine(kakemonoPen, x(1), hx, x(1) + 100, hx - 200)
-            iny.DrawLine(kakemonoPen, x(1) - 100, hx - 200, x(1) + 100, hx - 200)
+            CanvasGraphics.DrawLine(kakemonoPen, x(1), hx, x(1) - 100, hx - 200)
+            CanvasGraphics.DrawLine(kakemonoPen, x(1), hx, x(1) + 100, hx - 200)
+            CanvasGraphics.DrawLine(kakemonoPen, x(1) - 100, hx - 200, x(1) + 100, hx - 200)
 
-            iny.DrawLine(kakemonoPen, x(1), hx, x(1) - 100, hx + 200)
-            iny.DrawLine(kakemonoPen, x(1), hx, x(1) + 100, hx + 200)
-            iny.DrawLine(kakemonoPen, x(1) - 100, hx + 200, x(1) + 100, hx + 200)
+            CanvasGraphics.DrawLine(kakemonoPen, x(1), hx, x(1) - 100, hx + 200)
+            CanvasGraphics.DrawLine(kakemonoPen, x(1), hx, x(1) + 100, hx + 200)
+            CanvasGraphics.DrawLine(kakemonoPen, x(1) - 100, hx + 200, x(1) + 100, hx + 200)
 
         ElseIf mh.SujikaiZusi(6) = 1 Then
             hy = Int((Val(mh.SujikaiZusi(1)) + Val(mh.SujikaiZusi(3))) / 2)
             x(2) = Int(Val(mh.SujikaiZusi(2)))
 
-            iny.DrawLine(kakemonoPen, hy, x(2), hy - 200, x(2) + 100)
-            iny.DrawLine(kakemonoPen, hy, x(2), hy - 200, x(2) - 100)
-            iny.DrawLine(kakemonoPen, hy - 200, x(2) - 100, hy - 200, x(2) + 100)
+            CanvasGraphics.DrawLine(kakemonoPen, hy, x(2), hy - 200, x(2) + 100)
+            CanvasGraphics.DrawLine(kakemonoPen, hy, x(2), hy - 200, x(2) - 100)
+            CanvasGraphics.DrawLine(kakemonoPen, hy - 200, x(2) - 100, hy - 200, x(2) + 100)
 
-            iny.DrawLine(kakemonoPen, hy, x(2), hy + 200, x(2) + 100)
-            iny.DrawLine(kakemonoPen, hy, x(2), hy + 200, x(2) - 100)
-            iny.DrawLine(kakemonoPen, hy + 200, x(2) - 100, hy + 200, x(2) + 100)
+            CanvasGraphics.DrawLine(kakemonoPen, hy, x(2), hy + 200, x(2) + 100)
+            CanvasGraphics.DrawLine(kakemonoPen, hy, x(2), hy + 200, x(2) - 100)
+            CanvasGraphics.DrawLine(kakemonoPen, hy + 200, x(2) - 100, hy + 200, x(2) + 100)
         ElseIf mh.SujikaiZusi(6) = 4 Then
             Dim C, E, F As Object
             tx1(0) = (Val(mh.SujikaiZusi(1)) + Val(mh.SujikaiZusi(3))) / 2
@@ -167,10 +167,10 @@ Partial Public Class maincad
 
             ' Points 1 and 2 are points 4 and 3 reflected through the midpoint, so these two lines
             ' cross at point 0 and form the shared apex of both triangles.
-            iny.DrawLine(kakemonoPen, x1(2), y1(2), x1(3), y1(3))
-            iny.DrawLine(kakemonoPen, x1(1), y1(1), x1(4), y1(4))
-            iny.DrawLine(kakemonoPen, x1(1), y1(1), x1(2), y1(2))
-            iny.DrawLine(kakemonoPen, x1(3), y1(3), x1(4), y1(4))
+            CanvasGraphics.DrawLine(kakemonoPen, x1(2), y1(2), x1(3), y1(3))
+            CanvasGraphics.DrawLine(kakemonoPen, x1(1), y1(1), x1(4), y1(4))
+            CanvasGraphics.DrawLine(kakemonoPen, x1(1), y1(1), x1(2), y1(2))
+            CanvasGraphics.DrawLine(kakemonoPen, x1(3), y1(3), x1(4), y1(4))
 
         ElseIf mh.SujikaiZusi(6) = 3 Then
             Dim C, E, F As Object
@@ -200,10 +200,10 @@ Partial Public Class maincad
             x1(4) = Int(tx1(4))
             y1(4) = Int(ty1(4))
 
-            iny.DrawLine(kakemonoPen, x1(2), y1(2), x1(3), y1(3))
-            iny.DrawLine(kakemonoPen, x1(1), y1(1), x1(4), y1(4))
-            iny.DrawLine(kakemonoPen, x1(1), y1(1), x1(2), y1(2))
-            iny.DrawLine(kakemonoPen, x1(3), y1(3), x1(4), y1(4))
+            CanvasGraphics.DrawLine(kakemonoPen, x1(2), y1(2), x1(3), y1(3))
+            CanvasGraphics.DrawLine(kakemonoPen, x1(1), y1(1), x1(4), y1(4))
+            CanvasGraphics.DrawLine(kakemonoPen, x1(1), y1(1), x1(2), y1(2))
+            CanvasGraphics.DrawLine(kakemonoPen, x1(3), y1(3), x1(4), y1(4))
         End If
         kakemonoPen.Dispose()
     End Sub

@@ -7,12 +7,12 @@ Partial Public Class maincad
 
     ''' <summary>
     ''' Checks each floor (column 8, values 1 to 3) and category (column 9, values 0 to 3)
-    ''' separately. A group whose rows all pass the alignment test gets its rows zeroed before tdh
+    ''' separately. A group whose rows all pass the alignment test gets its rows zeroed before CompactJusokuData
     ''' runs. Rows are indexed from 1, and each row holds columns 0 to 10.
     ''' </summary>
-    Private Sub tdg()
+    Private Sub ClearCollinearJusokuGroups()
 
-        ' With no rows, nothing is checked or cleared and tdh is not called.
+        ' With no rows, nothing is checked or cleared and CompactJusokuData is not called.
         If ma.mh.JusokuCount > 0 Then
             Dim i As Integer, j As Integer
             ' One flag per category for each floor. 0 means the group has not been seen yet, 1
@@ -495,7 +495,7 @@ Partial Public Class maincad
 
             ' Runs only when there was at least one row. By the time it runs, every group that
             ' passed has already been zeroed.
-            tdh()
+            CompactJusokuData()
         End If
 
     End Sub

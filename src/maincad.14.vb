@@ -5,8 +5,8 @@ Imports System
 Imports ma
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
-    Private ipa As Integer
-    Private ils As String
+    Private LastTableView As Integer
+    Private SavedSnapStatusText As String
     Private jiPH As Single
 
     ''' <summary>
@@ -257,7 +257,7 @@ Partial Public Class maincad
                 ToolStrip１階.Checked = True
                 ToolStrip１階.Image = My.Resources.K1f2
                 mh.JikuHyoji = 0
-                ipa = 0
+                LastTableView = 0
                 mh.Kaisu = 1
 
                 ' On the first floor, the lower-floor option is usable only in mode 20. The
@@ -330,7 +330,7 @@ Partial Public Class maincad
                 ToolStrip２階.Checked = True
                 ToolStrip２階.Image = My.Resources.K2f2
                 mh.JikuHyoji = 0
-                ipa = 0
+                LastTableView = 0
                 mh.Kaisu = 2
 
                 RadioButton下階.Enabled = True
@@ -473,10 +473,10 @@ Partial Public Class maincad
                     倒壊解析用ToolStripMenuItem.Enabled = False
                 End If
                 If 標準壁表示ToolStripMenuItem.Checked = True Then
-                    Call tel()
+                    Call LayoutSujikaiCountPanel()
                 End If
                 If 斜め壁表示ToolStripMenuItem.Checked = True Then
-                    Call tek()
+                    Call LayoutSujikaiLegendPanel()
                 End If
                 Panel筋かい表.Visible = False
                 If RadioButton通り芯入力.Checked = True And iqc = True Then
@@ -538,7 +538,7 @@ Partial Public Class maincad
                 End If
             Case 19  ''' 2011/10/27
                 '計算結果表示に入った時の処理  2018
-                tcx()
+                RecalcJunKabeBairitu()
 
                 ' KekkaFormChk 0 opens the calculation results. KekkaFormChk 1 opens the joint
                 ' results.
@@ -568,12 +568,12 @@ Partial Public Class maincad
                     If Radio枠組壁工法.Checked = True Then GoTo 300  '20030717追加
                     '階高チェック必要 2011/07
                     Call tld()
-                    ' When iim is False after tld, the height warnings and tkz are skipped.
+                    ' When iim is False after tld, the height warnings and CheckKaidakaTeigenNeeded are skipped.
                     If iim = False Then GoTo 300
-                    ' The warning fires above 3500, but the extra check tkz only runs when some
+                    ' The warning fires above 3500, but the extra check CheckKaidakaTeigenNeeded only runs when some
                     ' height exceeds 3200. For example, a two-storey house with heights 3300 and
-                    ' 2800 gets no warning but still runs tkz. With Kaidate 2, neither skip line
-                    ' below matches, so tkz always runs.
+                    ' 2800 gets no warning but still runs CheckKaidakaTeigenNeeded. With Kaidate 2, neither skip line
+                    ' below matches, so CheckKaidakaTeigenNeeded always runs.
                     If mh.Kaidate = 0 And Val(Text階高平家.Text) > 3500 Then
                         MessageBox.Show(ml.pjg(), ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                     ElseIf mh.Kaidate = 1 And (Val(Text階高１階.Text) > 3500 Or Val(Text階高２階.Text) > 3500) Then
@@ -581,12 +581,12 @@ Partial Public Class maincad
                     End If
                     If (mh.Kaidate = 0 And Val(Text階高平家.Text) <= 3200) Then GoTo 300
                     If (mh.Kaidate = 1 And Val(Text階高１階.Text) <= 3200 And Val(Text階高２階.Text) <= 3200) Then GoTo 300
-                    Call tkz()
+                    Call CheckKaidakaTeigenNeeded()
 300:
                     ' The weight is computed and split onto each floor before any wall calculation
                     ' reads it.
                     If mh.Hoho1JurypChk = True Then
-                        Call jsKaze3() '計算前に重量計算する
+                        Call CheckSyokeiJuryoBeforeCalc() '計算前に重量計算する
                         Call Button必要壁量計算_Click(Button必要壁量計算, EventArgs.Empty)   '各床に分配する
                     End If
 
@@ -604,7 +604,7 @@ Partial Public Class maincad
                     ' This check and the following ones stop the calculation as soon as HozonCHK
                     ' no longer matches the copy taken at the top.
                     If mh.sttvwxy <> mh.HozonCHK Then Exit Sub
-                    Call tnt()
+                    Call CheckAfAndRoofInputs()
                     If mh.stuvwxy <> mh.HozonCHK Then Exit Sub
                     ' An empty drawing has nothing to calculate. The floor button matching Kaisu
                     ' is restored instead of the results button.
@@ -674,7 +674,7 @@ Partial Public Class maincad
                     MessageBox.Show(onq(), onr(), _
                     MessageBoxButtons.OK, MessageBoxIcon.Information)
 503:
-                    Call tlm()
+                    Call CheckDrawingExtents()
                     If mh.stuuwxy <> mh.HozonCHK Then
                         Exit Sub
                     End If
@@ -689,19 +689,19 @@ Partial Public Class maincad
                     ProgressBar進捗.Value = 0
                     Label進捗.Text = ml.pjk()
                     Panel進捗.Visible = True
-                    Call tll()
+                    Call CompactDrawingTables()
                     ProgressBar進捗.Value = 10
-                    Call toy()
+                    Call CalcYukaMensekiPerStorey()
 
                     '2004.02.11・・・・・・・・
-                    Call tgj() '小屋梁、胴差、梁が一致していない点の確認
+                    Call RecalcSinseiMenseki() '小屋梁、胴差、梁が一致していない点の確認
 
                     ProgressBar進捗.Value = 20
-                    Call tpb()
+                    Call CalcTairyokuKabeRyo()
 
                     ProgressBar進捗.Value = 30
 
-                    Call tpa()
+                    Call CalcJuntaiKabeRyo()
 
                     ProgressBar進捗.Value = 50
 
@@ -752,15 +752,15 @@ Partial Public Class maincad
                     main_bord.Enabled = False
                     Me.TabControl1.Enabled = False
 
-                    Call tci() '4321  'ここに計算処理開始
+                    Call CalcJusikuBalMenseki() '4321  'ここに計算処理開始
                     '        ここに計算処理終了
-                    Call tcj() '6543　少し待つ
+                    Call AddJusikuBalKaku3Menseki() '6543　少し待つ
                     ProgressBar進捗.Value = 60
-                    Call tch()
+                    Call CalcJusikuKoyaMenseki()
 
                     ProgressBar進捗.Value = 70
 
-                    Call tcn()
+                    Call RebuildJusokuMenseki()
                     ProgressBar進捗.Value = 80
 
                     ' Each floor with more than 60 floor entries gets its own warning. Floors 1 to
@@ -778,13 +778,13 @@ Partial Public Class maincad
                         MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If
 
-                    Call tmn()
-                    Call tmo()
-                    Call tmp()
+                    Call CheckSujikai900MimanX()
+                    Call CheckSujikai900MimanY()
+                    Call CheckSujikai900MimanN()
 
-                    Call tdr()
+                    Call CalcTyokaKabeRitu()
 
-                    Call tdq() '上代の数字をモデル圧縮時の出力データに合わせる
+                    Call CalcTyokaHasiraRitu() '上代の数字をモデル圧縮時の出力データに合わせる
                     ProgressBar進捗.Value = 100
 
                     Panel進捗.Visible = False
@@ -825,12 +825,12 @@ Partial Public Class maincad
                     Application.DoEvents()
                     '2013/12軸組完成外 必要ならWPをP.Wに書き込み
                     mh.TairyokuKabekaisu = mh.Kaisu
-                    ' TairyokuKabekaisu is set to the current floor just before tok runs.
-                    Call tok()
+                    ' TairyokuKabekaisu is set to the current floor just before CheckToorisinCovered runs.
+                    Call CheckToorisinCovered()
 
-                    ' tmq runs only for two-storey buildings. It must stay between tok and tpc.
-                    If mh.Kaidate = 1 Then Call tmq()  'この位置が肝心
-                    Call tpc()
+                    ' BuildSeinoYukaRows runs only for two-storey buildings. It must stay between CheckToorisinCovered and CalcSeinoHituyoKabeRyo.
+                    If mh.Kaidate = 1 Then Call BuildSeinoYukaRows()  'この位置が肝心
+                    Call CalcSeinoHituyoKabeRyo()
                     SetugoKekka.Show()
                     Exit Sub
                 End If
@@ -867,8 +867,8 @@ Partial Public Class maincad
                     MessageBoxIcon.Exclamation)
                 End If
                 '前の表示に戻す
-                If ipa = 0 Then
-                    ' ipa holds the last table view, with 0 meaning a floor plan. The button that
+                If LastTableView = 0 Then
+                    ' LastTableView holds the last table view, with 0 meaning a floor plan. The button that
                     ' matches it is rechecked because all buttons were cleared at the top.
                     mh.JikuHyoji = 0
                     Select Case mh.Kaisu
@@ -885,14 +885,14 @@ Partial Public Class maincad
                             ToolStripＲ階.Checked = True
                             ToolStripＲ階.Image = My.Resources.KRf3
                     End Select
-                ElseIf ipa = 2 Then
+                ElseIf LastTableView = 2 Then
                     ToolStripＹ方向軸組.Checked = True
-                ElseIf ipa = 3 Then
+                ElseIf LastTableView = 3 Then
                     ToolStrip斜め軸組.Checked = True
                 End If
                 Exit Sub
 320:
-                Call tmn() '壁有り登録をクリアーに変更20070316
+                Call CheckSujikai900MimanX() '壁有り登録をクリアーに変更20070316
                 If mh.Sujikai900MimanChkX1 = True Then
 
                     MessageBox.Show(pco(), pcp(), _
@@ -908,14 +908,14 @@ Partial Public Class maincad
                     MessageBox.Show(pcr(), pcp(), _
                     MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
-                Call tfv() '20070209追加
+                Call 出隅柱１階２階確認() '20070209追加
                 System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
 
                 ToolStripＸ方向軸組.Checked = True
                 ToolStripＸ方向軸組.Image = My.Resources.Xjiku2
-                ' ipa and JikuHyoji are set before the counter check, so a stop on the sixth entry
+                ' LastTableView and JikuHyoji are set before the counter check, so a stop on the sixth entry
                 ' still records the X table as current.
-                ipa = 1
+                LastTableView = 1
                 mh.JikuHyoji = 1
                 ' The X table has its own counter, Kaisu31. The Y table uses Kaisu32 and the
                 ' diagonal table uses Kaisu33.
@@ -955,7 +955,7 @@ Partial Public Class maincad
                     MessageBoxIcon.Exclamation)
                 End If
                 '前の表示に戻す
-                If ipa = 0 Then
+                If LastTableView = 0 Then
                     mh.JikuHyoji = 0
                     Select Case mh.Kaisu
                         Case 1
@@ -971,14 +971,14 @@ Partial Public Class maincad
                             ToolStripＲ階.Checked = True
                             ToolStripＲ階.Image = My.Resources.KRf3
                     End Select
-                ElseIf ipa = 1 Then
+                ElseIf LastTableView = 1 Then
                     ToolStripＸ方向軸組.Checked = True
-                ElseIf ipa = 3 Then
+                ElseIf LastTableView = 3 Then
                     ToolStrip斜め軸組.Checked = True
                 End If
                 Exit Sub
 321:
-                Call tmo() '壁有り登録20070316
+                Call CheckSujikai900MimanY() '壁有り登録20070316
                 If mh.Sujikai900MimanChkY1 = True Then
 
                     MessageBox.Show(pcs(), pcp(), _
@@ -994,12 +994,12 @@ Partial Public Class maincad
                     MessageBox.Show(pcu(), pcp(), _
                     MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
-                Call tfv() '20070209追加
+                Call 出隅柱１階２階確認() '20070209追加
                 System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
 
                 ToolStripＹ方向軸組.Checked = True
                 ToolStripＹ方向軸組.Image = My.Resources.Yjiku2
-                ipa = 2
+                LastTableView = 2
                 mh.JikuHyoji = 2
                 If mh.HozonCHK = True Then '計算必要性
                     mh.Kaisu32 = mh.Kaisu32 + 1
@@ -1031,7 +1031,7 @@ Partial Public Class maincad
                     End If
                 End If
                 '前の表示に戻す
-                If ipa = 0 Then
+                If LastTableView = 0 Then
                     mh.JikuHyoji = 0
                     Select Case mh.Kaisu
                         Case 1
@@ -1047,14 +1047,14 @@ Partial Public Class maincad
                             ToolStripＲ階.Checked = True
                             ToolStripＲ階.Image = My.Resources.KRf3
                     End Select
-                ElseIf ipa = 1 Then
+                ElseIf LastTableView = 1 Then
                     ToolStripＸ方向軸組.Checked = True
-                ElseIf ipa = 2 Then
+                ElseIf LastTableView = 2 Then
                     ToolStripＹ方向軸組.Checked = True
                 End If
                 Exit Sub
 322:
-                Call tmp() '壁有り登録20070316
+                Call CheckSujikai900MimanN() '壁有り登録20070316
                 If mh.Sujikai900MimanChkN1 = True Then
 
                     MessageBox.Show(pcv(), pcp(), _
@@ -1070,12 +1070,12 @@ Partial Public Class maincad
                     MessageBox.Show(pcv(), pcp(), _
                     MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
-                Call tfv() '20070209追加
+                Call 出隅柱１階２階確認() '20070209追加
                 System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
 
                 ToolStrip斜め軸組.Checked = True
                 ToolStrip斜め軸組.Image = My.Resources.Njiku2
-                ipa = 3
+                LastTableView = 3
                 ' JikuHyoji 3 keeps the diagonal table out of the X and Y steps in the shared
                 ' table layout.
                 mh.JikuHyoji = 3
@@ -1118,7 +1118,7 @@ Partial Public Class maincad
                         End If
                     End If
                 End If
-                Call tfh()
+                Call UpdateTokusyuKabeButtons()
                 mh.DXF_HyojiChk = False
                 iro = False
                 mh.WorkLineCount = mh.LineCount
@@ -1258,10 +1258,10 @@ Partial Public Class maincad
                     倒壊解析用ToolStripMenuItem.Enabled = False
                 End If
                 If 標準壁表示ToolStripMenuItem.Checked = True Then
-                    Call tel()
+                    Call LayoutSujikaiCountPanel()
                 End If
                 If 斜め壁表示ToolStripMenuItem.Checked = True Then
-                    Call tek()
+                    Call LayoutSujikaiLegendPanel()
                 End If
                 ' The brace table is pinned to the top right corner of the drawing.
                 Panel筋かい表.Left = main_bord.Left + main_bord.Width - Panel筋かい表.Width
@@ -1449,18 +1449,18 @@ Partial Public Class maincad
                         If mh.WorkStyle >= 8 And mh.WorkStyle <= 17 Then
                             If mh.KabeNyuryokujiSiyouChk = True Then
                                 If Radio軸組工法.Checked = True Then
-                                    Call tfi()
+                                    Call ListJikugumiKabeMemo()
                                 Else
-                                    Call tfj()
+                                    Call ListWakugumiKabeMemo()
                                 End If
                             End If
                         ElseIf mh.WorkStyle = 34 Then
                             ListBox8.Items.Clear()
                             ListBox8.Visible = False
                         ElseIf mh.WorkStyle >= 25 And mh.WorkStyle <= 30 Or mh.WorkStyle = 78 Then
-                            Call tfl()
+                            Call ListSpanBunkatuPositions()
                         ElseIf mh.WorkStyle >= 40 And mh.WorkStyle <= 59 Then
-                            Call tfk()
+                            Call ListTokusyuKabeYoso()
                         End If
                     End If
                 ElseIf mh.WorkSentakuSyile = 9 Then
@@ -1495,8 +1495,8 @@ Partial Public Class maincad
                 Panel梁種類.Visible = False
                 Panel分割梁編集.Visible = False
                 ListBox8.Visible = False
-                ' ils keeps snap text label 4, which is blanked below while a table is shown.
-                ils = ToolStripStatusLabel4.Text
+                ' SavedSnapStatusText keeps snap text label 4, which is blanked below while a table is shown.
+                SavedSnapStatusText = ToolStripStatusLabel4.Text
                 ' Save the status texts only when nothing is saved yet. Entering a table
                 ' overwrites all four labels further down, so moving from one table to another
                 ' would otherwise save the table texts in place of the floor-plan texts.
@@ -1506,21 +1506,21 @@ Partial Public Class maincad
                     ikp = ToolStripStatusLabel3.Text
                 End If
                 If (mh.WorkStyle = 4 Or mh.WorkStyle = 5) And ToolStripStatusLabel1.Text = pho() Then
-                    Call tep()
+                    Call CommitCopiedLines()
                     Panel属性移動.Visible = False
                 End If
                 Group壁仕様.Visible = False
                 ' The toolbar stays disabled while the tables are prepared and is enabled again
-                ' after tee.
+                ' after DrawJikugumiSetugoLabels.
                 Me.ToolStrip1.Enabled = False
                 前に戻すToolStripMenuItem.Enabled = False
                 前に戻す２ToolStripMenuItem.Enabled = False
                 前に戻す３ToolStripMenuItem.Enabled = False
                 バックＤＡＴＡ読込ToolStripMenuItem.Enabled = False
-                ' Relayout is done only while ipu is False. The progress panel is centred with a
+                ' Relayout is done only while SplitterMoved is False. The progress panel is centred with a
                 ' 3-pixel left shift. For example, a width of 1200 and a panel width of 400 give a
                 ' left of 397.
-                If ipu = False Then
+                If SplitterMoved = False Then
                     GamenSaihyoji()
                     Panel進捗.Left = Int((Me.Width - Panel進捗.Width) / 2 - 3)
                     Panel進捗.Top = Int((Me.Height - Panel進捗.Height) / 2)
@@ -1573,18 +1573,18 @@ Partial Public Class maincad
                 名前を付けて保存ToolStripMenuItem.Enabled = False
                 Panel筋かい表.Left = sub_bord.Left + sub_bord.Width - Panel筋かい表.Width
                 Panel筋かい表.Top = sub_bord.Top
-                Call tcx()
-                Call tll()
-                Call tcr()
-                Call tee()
+                Call RecalcJunKabeBairitu()
+                Call CompactDrawingTables()
+                Call DrawJikugumiView()
+                Call DrawJikugumiSetugoLabels()
                 Me.ToolStrip1.Enabled = True
                 Call tic()
                 Call tej()
                 ' Only the X and Y tables build the brace table and enable its sub-panel button.
                 ' The diagonal table leaves that button disabled.
                 If mh.JikuHyoji = 1 Or mh.JikuHyoji = 2 Then
-                    Call ten()
-                    Call tem()
+                    Call UpdateSujikaiCounts()
+                    Call LayoutSujikaiFloorCountPanel()
                     If サブパネルToolStripMenuItem.Checked = True Then
                         Panel筋かい表.Visible = True
                     End If
@@ -1609,20 +1609,20 @@ Partial Public Class maincad
 
     ''' <summary>
     ''' Runs the input checks made before a wall calculation: the Af floor areas against the
-    ''' storey labels (jsKaze4), then the roof class against the roof finish (jsKaze5). Each only
+    ''' storey labels (CheckUchiwakeAfMatchesKaidate), then the roof class against the roof finish (CheckYaneClassMatchesSiage). Each only
     ''' warns, so the calculation goes on either way.
     ''' </summary>
-    Private Sub tnt()
-        jsKaze4()
-        jsKaze5()
+    Private Sub CheckAfAndRoofInputs()
+        CheckUchiwakeAfMatchesKaidate()
+        CheckYaneClassMatchesSiage()
     End Sub
 
     ''' <summary>
     ''' Rebuilds the quarter-strip floor areas (JusokuTakakuMenseki, JusikuKaiMenseki1/2) after
-    ''' tch, tci and tcj. CalcJusokuMenseki only adds to these tables, so they are cleared first.
+    ''' CalcJusikuKoyaMenseki, CalcJusikuBalMenseki and AddJusikuBalKaku3Menseki. CalcJusokuMenseki only adds to these tables, so they are cleared first.
     ''' CalcJusokuKabe then runs the quarter check on them.
     ''' </summary>
-    Private Sub tcn()
+    Private Sub RebuildJusokuMenseki()
         Dim i, j As Integer
         For i = 0 To 3
             For j = 0 To 3
@@ -1642,7 +1642,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Floor areas of storeys 1 to 3 from the drawn floors: quads (CadData type 2), triangles
     ''' (type 5) and polygons (type 500), one figure per storey (column 8) and figure number (column
-    ''' 9). The attic rooms (type 10 with column 11 = 0, as tch reads them) go to KoyauraMenseki
+    ''' 9). The attic rooms (type 10 with column 11 = 0, as CalcJusikuKoyaMenseki reads them) go to KoyauraMenseki
     ''' and SumKoyauraMenseki instead of 重床面積, and their highest attic height (column 5) to
     ''' MaxKoyaTakasa. A quad or room takes the box of its edges; a triangle or polygon takes the
     ''' points its rows start at, in row order, as UpdateTakakuYukaData does. Coordinates are in
@@ -1650,10 +1650,10 @@ Partial Public Class maincad
     ''' (0 width, 1 depth, 4 area, 5 type) and its area to SumYukaMensekiB and SumYukaMenseki; a
     ''' floor also adds its first moment (area × centre in m) to SumNX/SumNY. A storey's totals are
     ''' also its share (the Sub arrays) in the storey below. The extent of each storey goes to
-    ''' MaxWidthX1..Y2, each storey's own centre of gravity to JusinX/Y, and tpg then places the
+    ''' MaxWidthX1..Y2, each storey's own centre of gravity to JusinX/Y, and CalcJusin then places the
     ''' centres of gravity of the lower storeys.
     ''' </summary>
-    Private Sub toy()
+    Private Sub CalcYukaMensekiPerStorey()
         Dim i, n, k, c, kind As Integer
         Dim px(31), py(31) As Double
         Dim a2, a, sx, sy, w, d As Double
@@ -1768,7 +1768,7 @@ NextFigure:
             mh.SumYukaMensekiSub(k) = mh.SumYukaMenseki(k)
             mh.SumNXSub(k) = mh.SumNX(k)
             mh.SumNYSub(k) = mh.SumNY(k)
-            ' A storey's own centre of gravity (mm), as tpg forms it; tpg redoes the lower storeys
+            ' A storey's own centre of gravity (mm), as CalcJusin forms it; CalcJusin redoes the lower storeys
             ' of a two- or three-storey house with the storeys above.
             mh.JusinX(k) = 0 : mh.JusinY(k) = 0
             If mh.重床面積(k) > 0 Then
@@ -1777,21 +1777,21 @@ NextFigure:
             End If
         Next k
         mh.YukaMensekiSanteiCHK = True
-        tpg()
+        CalcJusin()
     End Sub
 
     ''' <summary>
     ''' Wall amounts of the bearing walls (CadData type 4) per storey (column 8, 1 to 3). A wall
     ''' whose ends share Y runs in X, one whose ends share X runs in Y; its amount is factor
     ''' (column 9, where the drawing stores KabeBairitu) × length, cut as Fix(factor × length ×
-    ''' 10) / 100 as tpa does. The sums go to
+    ''' 10) / 100 as CalcJuntaiKabeRyo does. The sums go to
     ''' SumKabeRyoX/Y and SumKabeRyoX1/Y1, the first moments to SumKabeKryoriX/Y, one row per wall
-    ''' to KabeSyuturyokuData1-3X/Y with the columns tpa uses, then the centre of rigidity
+    ''' to KabeSyuturyokuData1-3X/Y with the columns CalcJuntaiKabeRyo uses, then the centre of rigidity
     ''' (GosinX/Y), the torsion sums, the elastic radii, the eccentric distances and ratios and the
-    ''' allowed distances, by the formulas tpa applies to its Seino_ arrays. Slanted walls are
+    ''' allowed distances, by the formulas CalcJuntaiKabeRyo applies to its Seino_ arrays. Slanted walls are
     ''' not counted here.
     ''' </summary>
-    Private Sub tpb()
+    Private Sub CalcTairyokuKabeRyo()
         Dim i, k, n, m As Integer
         Dim f, L, r As Double
         Dim tbl(,) As Object
@@ -1836,8 +1836,8 @@ NextFigure:
                         tbl(n, 2) = L
                         tbl(n, 3) = r
                         ipj = i
-                        tex()
-                        tbl(n, 4) = iou
+                        SetJuntaiKabeLabelText()
+                        tbl(n, 4) = JuntaiKabeLabelText
                         tbl(n, 8) = Fix(f * L * Val(mh.CadData(i, 1)) / 10) / 1000
                     End If
                 ElseIf Val(mh.CadData(i, 1)) = Val(mh.CadData(i, 3)) Then
@@ -1862,8 +1862,8 @@ NextFigure:
                         tbl(n, 2) = L
                         tbl(n, 3) = r
                         ipj = i
-                        tex()
-                        tbl(n, 4) = iou
+                        SetJuntaiKabeLabelText()
+                        tbl(n, 4) = JuntaiKabeLabelText
                         tbl(n, 8) = Fix(f * L * Val(mh.CadData(i, 1)) / 10) / 1000
                     End If
                 End If
@@ -1939,7 +1939,7 @@ NextFigure:
     ''' an empty note (4). Seino_YukaMaisu counts the rows, at most 20, and Seino_JUNYukaMenseki
     ''' sums their areas.
     ''' </summary>
-    Private Sub tmq()
+    Private Sub BuildSeinoYukaRows()
         Dim i, k, q, c As Integer
         Dim x1, x2, y1, y2, a As Double
         Dim tbl(,) As Object

@@ -3,7 +3,7 @@ Imports System.Math
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
-    Private Sub tdh()        '地番データ整理
+    Private Sub CompactJusokuData()        '地番データ整理
         Dim i, j, jj As Integer
 
         Dim DD(1000, 15) As Object
@@ -47,7 +47,7 @@ PP1:
 
     End Sub
 
-    Private Sub tdi()        'ＣＡＤ 地図 編集
+    Private Sub DrawRitumenDxfData()        'ＣＡＤ 地図 編集
         Dim id, j As Integer
         Dim mji As String
         Dim pz As New Drawing.Pen(ColorTranslator.FromOle(RGB(240, 240, 240)))
@@ -120,7 +120,7 @@ PP1:
                     For j = 1 To 4
                         pl(j) = Val(ma.mh.DxfDataX(id, j))
                     Next j
-                    inz.DrawLine(pz, pl(1), pl(2), pl(3), pl(4))
+                    RitumenGraphics.DrawLine(pz, pl(1), pl(2), pl(3), pl(4))
                 ElseIf ma.mh.DxfDataX(id, 0) = 2 Then
                     '円の場合
                     For j = 1 To 3
@@ -128,10 +128,10 @@ PP1:
                     Next j
                     ' Converts centre and radius to a bounding box: centre (10, 20) with radius 5
                     ' gives the rectangle (5, 15, 10, 10).
-                    inz.DrawEllipse(pz, pl(1) - pl(3), pl(2) - pl(3), pl(3) * 2, pl(3) * 2)
+                    RitumenGraphics.DrawEllipse(pz, pl(1) - pl(3), pl(2) - pl(3), pl(3) * 2, pl(3) * 2)
                 ElseIf ma.mh.DxfDataX(id, 0) = 3 Then
                     '文字列の場合
-                    inz.ScaleTransform(1, -1)
+                    RitumenGraphics.ScaleTransform(1, -1)
                     ' For text rows column 3 is the height, scaled by the same rule as the default
                     ' size.
                     mojisize = ma.mh.DxfDataX(id, 3)
@@ -145,16 +145,16 @@ PP1:
                     Next
 
                     mji = ma.mh.DxfDataX(id, 6)
-                    SizeOfString = inz.MeasureString(mji, mji_font, 10000, sf)
+                    SizeOfString = RitumenGraphics.MeasureString(mji, mji_font, 10000, sf)
                     tx = pl(1)
                     ' After the flip, this y puts the bottom of the measured text box on the
                     ' insertion point's y, so text sits above its point rather than below it.
                     ty = -SizeOfString.Height - pl(2)
                     ' Only strings shorter than DxfMojiSu characters are drawn.
                     If Len(mji) < ma.mh.DxfMojiSu Then
-                        inz.DrawString(mji, mji_font, hb, tx, ty)
+                        RitumenGraphics.DrawString(mji, mji_font, hb, tx, ty)
                     End If
-                    inz.ScaleTransform(1, -1)
+                    RitumenGraphics.ScaleTransform(1, -1)
                 End If
             Next id
         ElseIf ma.mh.JikuHyoji = 2 And ma.mh.DxfDataYcount > 0 Then
@@ -203,16 +203,16 @@ PP1:
                     For j = 1 To 4
                         pl(j) = Val(ma.mh.DxfDataY(id, j))
                     Next j
-                    inz.DrawLine(pz, pl(1), pl(2), pl(3), pl(4))
+                    RitumenGraphics.DrawLine(pz, pl(1), pl(2), pl(3), pl(4))
                 ElseIf ma.mh.DxfDataY(id, 0) = 2 Then
                     '円の場合
                     For j = 1 To 3
                         pl(j) = Val(ma.mh.DxfDataY(id, j))
                     Next j
-                    inz.DrawEllipse(pz, pl(1) - pl(3), pl(2) - pl(3), pl(3) * 2, pl(3) * 2)
+                    RitumenGraphics.DrawEllipse(pz, pl(1) - pl(3), pl(2) - pl(3), pl(3) * 2, pl(3) * 2)
                 ElseIf ma.mh.DxfDataY(id, 0) = 3 Then
                     '文字列の場合
-                    inz.ScaleTransform(1, -1)
+                    RitumenGraphics.ScaleTransform(1, -1)
                     mojisize = ma.mh.DxfDataY(id, 3)
                     If ma.mh.scaleFactor > 0.04 Then
                         mojisize = Fix(mojisize * 0.04 / ma.mh.scaleFactor)
@@ -224,13 +224,13 @@ PP1:
                     Next
 
                     mji = ma.mh.DxfDataY(id, 6)
-                    SizeOfString = inz.MeasureString(mji, mji_font, 10000, sf)
+                    SizeOfString = RitumenGraphics.MeasureString(mji, mji_font, 10000, sf)
                     tx = pl(1)
                     ty = -SizeOfString.Height - pl(2)
                     If Len(mji) < ma.mh.DxfMojiSu Then
-                        inz.DrawString(mji, mji_font, hb, tx, ty)
+                        RitumenGraphics.DrawString(mji, mji_font, hb, tx, ty)
                     End If
-                    inz.ScaleTransform(1, -1)
+                    RitumenGraphics.ScaleTransform(1, -1)
                 End If
             Next id
         End If

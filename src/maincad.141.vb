@@ -6,8 +6,8 @@ Imports System.Drawing.Drawing2D
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
-    Dim ijv As Object
-    Dim ijw As Object
+    Dim YukaJuhukuTestX As Object
+    Dim YukaJuhukuTestY As Object
 
 
     ''' <summary>
@@ -42,14 +42,14 @@ Partial Public Class maincad
             MessageBox.Show(ml.orf, ml.ғ, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
             Exit Sub
         End If
-        ' Answering No skips the deletion but still runs tll() and the duplicate prompt; dcount4
+        ' Answering No skips the deletion but still runs CompactDrawingTables() and the duplicate prompt; dcount4
         ' and dcount3 then stay 0.
         If MessageBox.Show(ml.org, ml.kfm, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.No Then
             GoTo lab1
         End If
 
         Windows.Forms.Cursor.Current = Cursors.WaitCursor
-        ' Counts are captured before deletion so the messages after tll() can report the
+        ' Counts are captured before deletion so the messages after CompactDrawingTables() can report the
         ' difference.
         dcount4 = mh.Kaku4Count
         dcount3 = mh.Kaku3Count
@@ -95,7 +95,7 @@ Partial Public Class maincad
         End If
 
 lab1:
-        tll()
+        CompactDrawingTables()
         Windows.Forms.Cursor.Current = Cursors.Default
 
         If dcount4 = mh.Kaku4Count And dcount3 = mh.Kaku3Count Then
@@ -164,13 +164,13 @@ lab3:
                             If counter = 4 Then
                                 ' The centre is truncated to one decimal toward zero, e.g. ijn 0
                                 ' and ijp 9.1 give 45.5, then 45, then 4.5.
-                                ijv = Fix(((ijn + ijp) * 10 / 2)) / 10
-                                ijw = Fix(((ijr + ijt) * 10 / 2)) / 10
+                                YukaJuhukuTestX = Fix(((ijn + ijp) * 10 / 2)) / 10
+                                YukaJuhukuTestY = Fix(((ijr + ijt) * 10 / 2)) / 10
                                 mh.Kaisu = mh.CadData(j, 8)
                                 ijy = i
                                 ijx = 41
-                                tdj()
-                                ' A removed room's lines are zeroed and tll() is called before the
+                                CheckYukaJuhuku()
+                                ' A removed room's lines are zeroed and CompactDrawingTables() is called before the
                                 ' scan continues.
                                 If mh.YukaJuhukuUMU Then
                                     ksu = ksu + 1
@@ -181,7 +181,7 @@ lab3:
                                             Next
                                         End If
                                     Next
-                                    tll()
+                                    CompactDrawingTables()
                                     ' Cleared so the next room's check does not inherit this
                                     ' result.
                                     mh.YukaJuhukuUMU = False
@@ -207,15 +207,15 @@ lab3:
                             ElseIf counter = 4 Then
                                 ijq = mh.CadData(j, 1)
                                 iju = mh.CadData(j, 2)
-                                ' E.g. corners (0,0) and (3.64,2.73) give ijv = Fix(18.2)/10 = 1.8
-                                ' and ijw = Fix(13.65)/10 = 1.3.
-                                ijv = Fix(((ijn + ijp) * 10 / 2)) / 10
-                                ijw = Fix(((ijr + ijt) * 10 / 2)) / 10
+                                ' E.g. corners (0,0) and (3.64,2.73) give YukaJuhukuTestX = Fix(18.2)/10 = 1.8
+                                ' and YukaJuhukuTestY = Fix(13.65)/10 = 1.3.
+                                YukaJuhukuTestX = Fix(((ijn + ijp) * 10 / 2)) / 10
+                                YukaJuhukuTestY = Fix(((ijr + ijt) * 10 / 2)) / 10
 
                                 mh.Kaisu = mh.CadData(j, 8)
                                 ijy = i
                                 ijx = 42
-                                tdj()
+                                CheckYukaJuhuku()
                                 If mh.YukaJuhukuUMU Then
                                     ksu = ksu + 1
                                     For k = 1 To mh.LineCount
@@ -225,7 +225,7 @@ lab3:
                                             Next
                                         End If
                                     Next
-                                    tll()
+                                    CompactDrawingTables()
                                     mh.YukaJuhukuUMU = False
                                     If i < mh.Kaku4Count Then
                                         GoTo lab3
@@ -259,25 +259,25 @@ lab4:
                             inp(2) = mh.CadData(j, 2)
                             ' Moving one third from the midpoint of vertices 2 and 3 toward vertex
                             ' 1 gives the centroid (x0+x1+x2)/3; both branches are the same
-                            ' formula. E.g. x 0, 3, 6 gives dim12 4.5 and ijv 4.5 - 1.5 = 3.0,
+                            ' formula. E.g. x 0, 3, 6 gives dim12 4.5 and YukaJuhukuTestX 4.5 - 1.5 = 3.0,
                             ' truncated to one decimal.
                             dim12 = (ino(1) + ino(2)) / 2
                             If ino(0) < dim12 Then
-                                ijv = Fix(((dim12 - ((dim12 - ino(0)) / 3)) * 10)) / 10
+                                YukaJuhukuTestX = Fix(((dim12 - ((dim12 - ino(0)) / 3)) * 10)) / 10
                             Else
-                                ijv = Fix(((dim12 + ((ino(0) - dim12) / 3)) * 10)) / 10
+                                YukaJuhukuTestX = Fix(((dim12 + ((ino(0) - dim12) / 3)) * 10)) / 10
                             End If
                             dim12 = (inp(1) + inp(2)) / 2
                             If inp(0) < dim12 Then
-                                ijw = Fix(((dim12 - ((dim12 - inp(0)) / 3)) * 10)) / 10
+                                YukaJuhukuTestY = Fix(((dim12 - ((dim12 - inp(0)) / 3)) * 10)) / 10
                             Else
-                                ijw = Fix(((dim12 + ((inp(0) - dim12) / 3)) * 10)) / 10
+                                YukaJuhukuTestY = Fix(((dim12 + ((inp(0) - dim12) / 3)) * 10)) / 10
                             End If
 
                             mh.Kaisu = mh.CadData(j, 8)
                             ijy = i
                             ijx = 30
-                            tdj()
+                            CheckYukaJuhuku()
                             If mh.YukaJuhukuUMU Then
                                 ksu = ksu + 1
                                 For k = 1 To mh.LineCount
@@ -287,7 +287,7 @@ lab4:
                                         Next
                                     End If
                                 Next
-                                tll()
+                                CompactDrawingTables()
                                 mh.YukaJuhukuUMU = False
                                 If i < mh.Kaku3Count Then
                                     GoTo lab4

@@ -8,7 +8,7 @@ Partial Public Class maincad
     ''' Sets mh.YukaJuhukuUMU when the planned member overlaps an existing box on the current floor
     ''' (mh.Kaisu), then runs the later checks in order until one flags a conflict.
     ''' </summary>
-    Private Sub tdj()
+    Private Sub CheckYukaJuhuku()
         Dim i_tdj, k_tdj As Integer
         Dim cnt_tdj_1 As Integer = 0        ' 軸組芯用
         Dim cnt_tdj_2 As Integer            ' 床・天井・軸組芯材用
@@ -23,7 +23,7 @@ Partial Public Class maincad
         Dim right_y_tdj_2 As Integer = 0
 
         ' One-unit tolerance used by the margin tests below.
-        iov = 1     '' 全ての不可視長さ
+        YukaJuhukuMargin = 1     '' 全ての不可視長さ
         ' Cleared on every call. It stays False unless some test below, or one of the later
         ' checks, sets it.
         mh.YukaJuhukuUMU = False
@@ -36,37 +36,37 @@ Partial Public Class maincad
                 ' triangle test all groups.
                 cnt_tdj_1 = mh.Kaku4Count - 1
 
-                If imi < imk Then
+                If DragStartX < DragEndX Then
                     ' Fix(x*10)/10 truncates toward zero to one decimal, e.g. 12.37 becomes 12.3
                     ' and -12.37 becomes -12.3. The ordering makes ijn <= ijp and ijr <= ijt,
                     ' which the box tests below rely on.
-                    ijn = Fix(imi * 10) / 10
+                    ijn = Fix(DragStartX * 10) / 10
 
-                    ijp = Fix(imk * 10) / 10
+                    ijp = Fix(DragEndX * 10) / 10
 
                 Else
-                    ijp = Fix(imi * 10) / 10
+                    ijp = Fix(DragStartX * 10) / 10
 
-                    ijn = Fix(imk * 10) / 10
+                    ijn = Fix(DragEndX * 10) / 10
 
                 End If
 
-                If imm < imo Then
-                    ijr = Fix(imm * 10) / 10
+                If DragStartY < DragEndY Then
+                    ijr = Fix(DragStartY * 10) / 10
 
-                    ijt = Fix(imo * 10) / 10
+                    ijt = Fix(DragEndY * 10) / 10
 
                 Else
-                    ijt = Fix(imm * 10) / 10
+                    ijt = Fix(DragStartY * 10) / 10
 
-                    ijr = Fix(imo * 10) / 10
+                    ijr = Fix(DragEndY * 10) / 10
 
                 End If
                 ' Centre of the rectangle, truncated to one decimal. Example: ijn 10.0 and ijp
                 ' 20.5 give Fix(305/2)/10 = 15.2.
-                ijv = (Fix((ijn + ijp) * 10 / 2)) / 10
+                YukaJuhukuTestX = (Fix((ijn + ijp) * 10 / 2)) / 10
 
-                ijw = (Fix((ijr + ijt) * 10 / 2)) / 10
+                YukaJuhukuTestY = (Fix((ijr + ijt) * 10 / 2)) / 10
 
             ElseIf mh.WorkStyle = 7 Then
                 cnt_tdj_1 = mh.Kaku4Count
@@ -87,11 +87,11 @@ Partial Public Class maincad
                     ' of vertices 1 and 2 moved a third of the way toward vertex 0, which equals
                     ' (v0+v1+v2)/3. Example: ino = 0, 6, 0 gives bf_tdj = 3, then 3 - (3 - 0)/3 =
                     ' 2 = (0+6+0)/3. The result is then truncated to one decimal.
-                    ijv = (Fix((bf_tdj - ((bf_tdj - ino(0)) / 3)) * 10)) / 10
+                    YukaJuhukuTestX = (Fix((bf_tdj - ((bf_tdj - ino(0)) / 3)) * 10)) / 10
 
                 Else
 
-                    ijv = (Fix((bf_tdj + ((ino(0) - bf_tdj) / 3)) * 10)) / 10
+                    YukaJuhukuTestX = (Fix((bf_tdj + ((ino(0) - bf_tdj) / 3)) * 10)) / 10
 
                 End If
 
@@ -99,11 +99,11 @@ Partial Public Class maincad
 
                 If inp(0) < bf_tdj Then
 
-                    ijw = (Fix((bf_tdj - ((bf_tdj - inp(0)) / 3)) * 10)) / 10
+                    YukaJuhukuTestY = (Fix((bf_tdj - ((bf_tdj - inp(0)) / 3)) * 10)) / 10
 
                 Else
 
-                    ijw = (Fix((bf_tdj + ((inp(0) - bf_tdj) / 3)) * 10)) / 10
+                    YukaJuhukuTestY = (Fix((bf_tdj + ((inp(0) - bf_tdj) / 3)) * 10)) / 10
 
                 End If
 
@@ -114,131 +114,131 @@ Partial Public Class maincad
                     cnt_tdj_1 = mh.Kaku4Count - 1
 
                     If mh.SutiNyurokuData(17) <> 0 Then
-                        ' Four explicit corners, offset from imq/imr, are kept in input order and
+                        ' Four explicit corners, offset from ClickX/ClickY, are kept in input order and
                         ' are not sorted. The centre below is the midpoint of corners 0 and 2, so
                         ' those two must be opposite corners.
-                        ijn = Fix((imq + Val(mh.SutiNyurokuZahyo(0, 0))) * 10) / 10
-                        ijr = Fix((imr + Val(mh.SutiNyurokuZahyo(0, 1))) * 10) / 10
-                        ijo = Fix((imq + Val(mh.SutiNyurokuZahyo(1, 0))) * 10) / 10
-                        ijs = Fix((imr + Val(mh.SutiNyurokuZahyo(1, 1))) * 10) / 10
+                        ijn = Fix((ClickX + Val(mh.SutiNyurokuZahyo(0, 0))) * 10) / 10
+                        ijr = Fix((ClickY + Val(mh.SutiNyurokuZahyo(0, 1))) * 10) / 10
+                        ijo = Fix((ClickX + Val(mh.SutiNyurokuZahyo(1, 0))) * 10) / 10
+                        ijs = Fix((ClickY + Val(mh.SutiNyurokuZahyo(1, 1))) * 10) / 10
 
-                        ijp = Fix((imq + Val(mh.SutiNyurokuZahyo(2, 0))) * 10) / 10
-                        ijt = Fix((imr + Val(mh.SutiNyurokuZahyo(2, 1))) * 10) / 10
-                        ijq = Fix((imq + Val(mh.SutiNyurokuZahyo(3, 0))) * 10) / 10
-                        iju = Fix((imr + Val(mh.SutiNyurokuZahyo(3, 1))) * 10) / 10
+                        ijp = Fix((ClickX + Val(mh.SutiNyurokuZahyo(2, 0))) * 10) / 10
+                        ijt = Fix((ClickY + Val(mh.SutiNyurokuZahyo(2, 1))) * 10) / 10
+                        ijq = Fix((ClickX + Val(mh.SutiNyurokuZahyo(3, 0))) * 10) / 10
+                        iju = Fix((ClickY + Val(mh.SutiNyurokuZahyo(3, 1))) * 10) / 10
 
-                        ijv = (Fix((ijn + ijp) * 10 / 2)) / 10
-                        ijw = (Fix((ijr + ijt) * 10 / 2)) / 10
+                        YukaJuhukuTestX = (Fix((ijn + ijp) * 10 / 2)) / 10
+                        YukaJuhukuTestY = (Fix((ijr + ijt) * 10 / 2)) / 10
                     Else
-                        ' Each branch puts the smaller value in ijn/ijr. The offsets are added to imq/imr
+                        ' Each branch puts the smaller value in ijn/ijr. The offsets are added to ClickX/ClickY
                         ' and truncated, and ijn/ijp follow from the comparison.
-                        If imq + mh.WWxx1 < imq + mh.WWxx2 Then
-                            ijn = Fix((imq + mh.WWxx1) * 10) / 10
-                            ijp = Fix((imq + mh.WWxx2) * 10) / 10
+                        If ClickX + mh.WWxx1 < ClickX + mh.WWxx2 Then
+                            ijn = Fix((ClickX + mh.WWxx1) * 10) / 10
+                            ijp = Fix((ClickX + mh.WWxx2) * 10) / 10
                         Else
-                            ijp = Fix((imq + mh.WWxx1) * 10) / 10
-                            ijn = Fix((imq + mh.WWxx2) * 10) / 10
+                            ijp = Fix((ClickX + mh.WWxx1) * 10) / 10
+                            ijn = Fix((ClickX + mh.WWxx2) * 10) / 10
                         End If
-                        If imr + mh.WWyy1 < imr + mh.WWyy2 Then
-                            ijr = Fix((imr + mh.WWyy1) * 10) / 10
-                            ijt = Fix((imr + mh.WWyy2) * 10) / 10
+                        If ClickY + mh.WWyy1 < ClickY + mh.WWyy2 Then
+                            ijr = Fix((ClickY + mh.WWyy1) * 10) / 10
+                            ijt = Fix((ClickY + mh.WWyy2) * 10) / 10
                         Else
-                            ijt = Fix((imr + mh.WWyy1) * 10) / 10
-                            ijr = Fix((imr + mh.WWyy2) * 10) / 10
+                            ijt = Fix((ClickY + mh.WWyy1) * 10) / 10
+                            ijr = Fix((ClickY + mh.WWyy2) * 10) / 10
                         End If
                     End If
-                    ijv = (Fix((ijn + ijp) * 10 / 2)) / 10
-                    ijw = (Fix((ijr + ijt) * 10 / 2)) / 10
+                    YukaJuhukuTestX = (Fix((ijn + ijp) * 10 / 2)) / 10
+                    YukaJuhukuTestY = (Fix((ijr + ijt) * 10 / 2)) / 10
                 Else
                     ' Values 1 to 4 each choose three of the four corners to form a triangle: 1
                     ' uses 0,1,3; 2 uses 0,2,3; 3 uses 0,1,2; 4 uses 1,2,3.
                     If mh.SutiNyurokuData(16) = 1 Then
                         cnt_tdj_1 = mh.Kaku4Count
                         If mh.SutiNyurokuData(17) <> 0 Then
-                            ino(0) = Fix((imq + mh.SutiNyurokuZahyo(0, 0)) * 10) / 10
-                            ino(1) = Fix((imq + mh.SutiNyurokuZahyo(1, 0)) * 10) / 10
-                            ino(2) = Fix((imq + mh.SutiNyurokuZahyo(3, 0)) * 10) / 10
+                            ino(0) = Fix((ClickX + mh.SutiNyurokuZahyo(0, 0)) * 10) / 10
+                            ino(1) = Fix((ClickX + mh.SutiNyurokuZahyo(1, 0)) * 10) / 10
+                            ino(2) = Fix((ClickX + mh.SutiNyurokuZahyo(3, 0)) * 10) / 10
 
-                            inp(0) = Fix((imr + mh.SutiNyurokuZahyo(0, 1)) * 10) / 10
-                            inp(1) = Fix((imr + mh.SutiNyurokuZahyo(1, 1)) * 10) / 10
-                            inp(2) = Fix((imr + mh.SutiNyurokuZahyo(3, 1)) * 10) / 10
+                            inp(0) = Fix((ClickY + mh.SutiNyurokuZahyo(0, 1)) * 10) / 10
+                            inp(1) = Fix((ClickY + mh.SutiNyurokuZahyo(1, 1)) * 10) / 10
+                            inp(2) = Fix((ClickY + mh.SutiNyurokuZahyo(3, 1)) * 10) / 10
 
                         Else
                             ' Without explicit corners, the triangle is built from the WWxx/WWyy
                             ' offsets, and the value in SutiNyurokuData(16) decides which corner
                             ' of that rectangle is left out.
-                            ino(0) = Fix((imq + mh.WWxx1) * 10) / 10
-                            ino(1) = Fix((imq + mh.WWxx2) * 10) / 10
-                            ino(2) = Fix((imq + mh.WWxx1) * 10) / 10
+                            ino(0) = Fix((ClickX + mh.WWxx1) * 10) / 10
+                            ino(1) = Fix((ClickX + mh.WWxx2) * 10) / 10
+                            ino(2) = Fix((ClickX + mh.WWxx1) * 10) / 10
 
-                            inp(0) = Fix((imr + mh.WWyy2) * 10) / 10
-                            inp(1) = Fix((imr + mh.WWyy2) * 10) / 10
-                            inp(2) = Fix((imr + mh.WWyy1) * 10) / 10
+                            inp(0) = Fix((ClickY + mh.WWyy2) * 10) / 10
+                            inp(1) = Fix((ClickY + mh.WWyy2) * 10) / 10
+                            inp(2) = Fix((ClickY + mh.WWyy1) * 10) / 10
 
                         End If
 
                     ElseIf mh.SutiNyurokuData(16) = 2 Then
                         cnt_tdj_1 = mh.Kaku4Count
                         If mh.SutiNyurokuData(17) <> 0 Then
-                            ino(0) = Fix((imq + mh.SutiNyurokuZahyo(0, 0)) * 10) / 10
-                            ino(1) = Fix((imq + mh.SutiNyurokuZahyo(2, 0)) * 10) / 10
-                            ino(2) = Fix((imq + mh.SutiNyurokuZahyo(3, 0)) * 10) / 10
+                            ino(0) = Fix((ClickX + mh.SutiNyurokuZahyo(0, 0)) * 10) / 10
+                            ino(1) = Fix((ClickX + mh.SutiNyurokuZahyo(2, 0)) * 10) / 10
+                            ino(2) = Fix((ClickX + mh.SutiNyurokuZahyo(3, 0)) * 10) / 10
 
-                            inp(0) = Fix((imr + mh.SutiNyurokuZahyo(0, 1)) * 10) / 10
-                            inp(1) = Fix((imr + mh.SutiNyurokuZahyo(2, 1)) * 10) / 10
-                            inp(2) = Fix((imr + mh.SutiNyurokuZahyo(3, 1)) * 10) / 10
+                            inp(0) = Fix((ClickY + mh.SutiNyurokuZahyo(0, 1)) * 10) / 10
+                            inp(1) = Fix((ClickY + mh.SutiNyurokuZahyo(2, 1)) * 10) / 10
+                            inp(2) = Fix((ClickY + mh.SutiNyurokuZahyo(3, 1)) * 10) / 10
 
                         Else
-                            ino(0) = Fix((imq + mh.WWxx1) * 10) / 10
-                            ino(1) = Fix((imq + mh.WWxx2) * 10) / 10
-                            ino(2) = Fix((imq + mh.WWxx1) * 10) / 10
+                            ino(0) = Fix((ClickX + mh.WWxx1) * 10) / 10
+                            ino(1) = Fix((ClickX + mh.WWxx2) * 10) / 10
+                            ino(2) = Fix((ClickX + mh.WWxx1) * 10) / 10
 
-                            inp(0) = Fix((imr + mh.WWyy1) * 10) / 10
-                            inp(1) = Fix((imr + mh.WWyy1) * 10) / 10
-                            inp(2) = Fix((imr + mh.WWyy2) * 10) / 10
+                            inp(0) = Fix((ClickY + mh.WWyy1) * 10) / 10
+                            inp(1) = Fix((ClickY + mh.WWyy1) * 10) / 10
+                            inp(2) = Fix((ClickY + mh.WWyy2) * 10) / 10
 
                         End If
 
                     ElseIf mh.SutiNyurokuData(16) = 3 Then
                         cnt_tdj_1 = mh.Kaku4Count
                         If mh.SutiNyurokuData(17) <> 0 Then
-                            ino(0) = Fix((imq + mh.SutiNyurokuZahyo(0, 0)) * 10) / 10
-                            ino(1) = Fix((imq + mh.SutiNyurokuZahyo(1, 0)) * 10) / 10
-                            ino(2) = Fix((imq + mh.SutiNyurokuZahyo(2, 0)) * 10) / 10
+                            ino(0) = Fix((ClickX + mh.SutiNyurokuZahyo(0, 0)) * 10) / 10
+                            ino(1) = Fix((ClickX + mh.SutiNyurokuZahyo(1, 0)) * 10) / 10
+                            ino(2) = Fix((ClickX + mh.SutiNyurokuZahyo(2, 0)) * 10) / 10
 
-                            inp(0) = Fix((imr + mh.SutiNyurokuZahyo(0, 1)) * 10) / 10
-                            inp(1) = Fix((imr + mh.SutiNyurokuZahyo(1, 1)) * 10) / 10
-                            inp(2) = Fix((imr + mh.SutiNyurokuZahyo(2, 1)) * 10) / 10
+                            inp(0) = Fix((ClickY + mh.SutiNyurokuZahyo(0, 1)) * 10) / 10
+                            inp(1) = Fix((ClickY + mh.SutiNyurokuZahyo(1, 1)) * 10) / 10
+                            inp(2) = Fix((ClickY + mh.SutiNyurokuZahyo(2, 1)) * 10) / 10
 
                         Else
-                            ino(0) = Fix((imq + mh.WWxx1) * 10) / 10
-                            ino(1) = Fix((imq + mh.WWxx2) * 10) / 10
-                            ino(2) = Fix((imq + mh.WWxx2) * 10) / 10
+                            ino(0) = Fix((ClickX + mh.WWxx1) * 10) / 10
+                            ino(1) = Fix((ClickX + mh.WWxx2) * 10) / 10
+                            ino(2) = Fix((ClickX + mh.WWxx2) * 10) / 10
 
-                            inp(0) = Fix((imr + mh.WWyy2) * 10) / 10
-                            inp(1) = Fix((imr + mh.WWyy2) * 10) / 10
-                            inp(2) = Fix((imr + mh.WWyy1) * 10) / 10
+                            inp(0) = Fix((ClickY + mh.WWyy2) * 10) / 10
+                            inp(1) = Fix((ClickY + mh.WWyy2) * 10) / 10
+                            inp(2) = Fix((ClickY + mh.WWyy1) * 10) / 10
 
                         End If
                     ElseIf mh.SutiNyurokuData(16) = 4 Then
                         cnt_tdj_1 = mh.Kaku4Count
                         If mh.SutiNyurokuData(17) <> 0 Then
-                            ino(0) = Fix((imq + mh.SutiNyurokuZahyo(1, 0)) * 10) / 10
-                            ino(1) = Fix((imq + mh.SutiNyurokuZahyo(2, 0)) * 10) / 10
-                            ino(2) = Fix((imq + mh.SutiNyurokuZahyo(3, 0)) * 10) / 10
+                            ino(0) = Fix((ClickX + mh.SutiNyurokuZahyo(1, 0)) * 10) / 10
+                            ino(1) = Fix((ClickX + mh.SutiNyurokuZahyo(2, 0)) * 10) / 10
+                            ino(2) = Fix((ClickX + mh.SutiNyurokuZahyo(3, 0)) * 10) / 10
 
-                            inp(0) = Fix((imr + mh.SutiNyurokuZahyo(1, 1)) * 10) / 10
-                            inp(1) = Fix((imr + mh.SutiNyurokuZahyo(2, 1)) * 10) / 10
-                            inp(2) = Fix((imr + mh.SutiNyurokuZahyo(3, 1)) * 10) / 10
+                            inp(0) = Fix((ClickY + mh.SutiNyurokuZahyo(1, 1)) * 10) / 10
+                            inp(1) = Fix((ClickY + mh.SutiNyurokuZahyo(2, 1)) * 10) / 10
+                            inp(2) = Fix((ClickY + mh.SutiNyurokuZahyo(3, 1)) * 10) / 10
 
                         Else
-                            ino(0) = Fix((imq + mh.WWxx1) * 10) / 10
-                            ino(1) = Fix((imq + mh.WWxx2) * 10) / 10
-                            ino(2) = Fix((imq + mh.WWxx2) * 10) / 10
+                            ino(0) = Fix((ClickX + mh.WWxx1) * 10) / 10
+                            ino(1) = Fix((ClickX + mh.WWxx2) * 10) / 10
+                            ino(2) = Fix((ClickX + mh.WWxx2) * 10) / 10
 
-                            inp(0) = Fix((imr + mh.WWyy1) * 10) / 10
-                            inp(1) = Fix((imr + mh.WWyy1) * 10) / 10
-                            inp(2) = Fix((imr + mh.WWyy2) * 10) / 10
+                            inp(0) = Fix((ClickY + mh.WWyy1) * 10) / 10
+                            inp(1) = Fix((ClickY + mh.WWyy1) * 10) / 10
+                            inp(2) = Fix((ClickY + mh.WWyy2) * 10) / 10
 
                         End If
                     End If
@@ -246,20 +246,20 @@ Partial Public Class maincad
                     ' were loaded into ino/inp above.
                     bf_tdj = (ino(1) + ino(2)) / 2
                     If ino(0) < bf_tdj Then
-                        ijv = (Fix((bf_tdj - ((bf_tdj - ino(0)) / 3)) * 10)) / 10
+                        YukaJuhukuTestX = (Fix((bf_tdj - ((bf_tdj - ino(0)) / 3)) * 10)) / 10
                     Else
-                        ijv = (Fix((bf_tdj + ((ino(0) - bf_tdj) / 3)) * 10)) / 10
+                        YukaJuhukuTestX = (Fix((bf_tdj + ((ino(0) - bf_tdj) / 3)) * 10)) / 10
                     End If
                     bf_tdj = (inp(1) + inp(2)) / 2
                     If inp(0) < bf_tdj Then
-                        ijw = (Fix((bf_tdj - ((bf_tdj - inp(0)) / 3)) * 10)) / 10
+                        YukaJuhukuTestY = (Fix((bf_tdj - ((bf_tdj - inp(0)) / 3)) * 10)) / 10
                     Else
-                        ijw = (Fix((bf_tdj + ((inp(0) - bf_tdj) / 3)) * 10)) / 10
+                        YukaJuhukuTestY = (Fix((bf_tdj + ((inp(0) - bf_tdj) / 3)) * 10)) / 10
                     End If
                 End If
             End If
         Else
-            ' When ijx is nonzero, ijn..iju, ino/inp and ijv/ijw are not computed here. The values
+            ' When ijx is nonzero, ijn..iju, ino/inp and YukaJuhukuTestX/YukaJuhukuTestY are not computed here. The values
             ' already held in these fields are used.
             cnt_tdj_1 = mh.Kaku4Count
         End If
@@ -324,37 +324,37 @@ Partial Public Class maincad
 
                                 ' 梁との取り合いチェック
                                 If (ijx = 0 And (mh.WorkStyle = 3 Or (mh.WorkStyle = 35 And mh.SutiNyurokuData(16) = 0 And mh.SutiNyurokuData(17) = 0))) Or ijx = 41 Then      ''2015.01
-                                    ' A one-unit margin (iov) shrinks the box, so a corner lying
+                                    ' A one-unit margin (YukaJuhukuMargin) shrinks the box, so a corner lying
                                     ' exactly on an edge, or within one unit of it, is not a
                                     ' conflict. Example: box x 100..200 gives 101 < x < 199, so x
                                     ' = 101 passes and 101.1 conflicts.
-                                    If (ijn > (left_x_tdj + iov)) And (ijn < (right_x_tdj - iov)) And (ijp > (left_x_tdj + iov)) And (ijp < (right_x_tdj - iov)) And (ijr > (left_y_tdj + iov)) And (ijr < (right_y_tdj - iov)) And (ijt > (left_y_tdj + iov)) And (ijt < (right_y_tdj - iov)) Then
+                                    If (ijn > (left_x_tdj + YukaJuhukuMargin)) And (ijn < (right_x_tdj - YukaJuhukuMargin)) And (ijp > (left_x_tdj + YukaJuhukuMargin)) And (ijp < (right_x_tdj - YukaJuhukuMargin)) And (ijr > (left_y_tdj + YukaJuhukuMargin)) And (ijr < (right_y_tdj - YukaJuhukuMargin)) And (ijt > (left_y_tdj + YukaJuhukuMargin)) And (ijt < (right_y_tdj - YukaJuhukuMargin)) Then
                                         mh.YukaJuhukuUMU = True
                                         ' The first conflict found ends the whole method, so the
-                                        ' later checks (tdk..tdp) do not run.
+                                        ' later checks (CheckYukaJuhukuInSankaku..tdp) do not run.
                                         GoTo sukipu0
                                     End If
                                     ' The centre test has no margin, only strict bounds, so it
                                     ' catches a candidate that spans the box without any corner
                                     ' falling inside it.
-                                    If (ijv > left_x_tdj) And (ijv < right_x_tdj) And (ijw > left_y_tdj) And (ijw < right_y_tdj) Then
+                                    If (YukaJuhukuTestX > left_x_tdj) And (YukaJuhukuTestX < right_x_tdj) And (YukaJuhukuTestY > left_y_tdj) And (YukaJuhukuTestY < right_y_tdj) Then
                                         mh.YukaJuhukuUMU = True
                                         GoTo sukipu0
                                     End If
 
-                                    If (ijn > (left_x_tdj + iov)) And (ijn < (right_x_tdj - iov)) And (ijr > (left_y_tdj + iov)) And (ijr < (right_y_tdj - iov)) Then
+                                    If (ijn > (left_x_tdj + YukaJuhukuMargin)) And (ijn < (right_x_tdj - YukaJuhukuMargin)) And (ijr > (left_y_tdj + YukaJuhukuMargin)) And (ijr < (right_y_tdj - YukaJuhukuMargin)) Then
                                         mh.YukaJuhukuUMU = True
                                         GoTo sukipu0
                                     End If
-                                    If (ijn > (left_x_tdj + iov)) And (ijn < (right_x_tdj - iov)) And (ijt > (left_y_tdj + iov)) And (ijt < (right_y_tdj - iov)) Then
+                                    If (ijn > (left_x_tdj + YukaJuhukuMargin)) And (ijn < (right_x_tdj - YukaJuhukuMargin)) And (ijt > (left_y_tdj + YukaJuhukuMargin)) And (ijt < (right_y_tdj - YukaJuhukuMargin)) Then
                                         mh.YukaJuhukuUMU = True
                                         GoTo sukipu0
                                     End If
-                                    If (ijp > (left_x_tdj + iov)) And (ijp < (right_x_tdj - iov)) And (ijr > (left_y_tdj + iov)) And (ijr < (right_y_tdj - iov)) Then
+                                    If (ijp > (left_x_tdj + YukaJuhukuMargin)) And (ijp < (right_x_tdj - YukaJuhukuMargin)) And (ijr > (left_y_tdj + YukaJuhukuMargin)) And (ijr < (right_y_tdj - YukaJuhukuMargin)) Then
                                         mh.YukaJuhukuUMU = True
                                         GoTo sukipu0
                                     End If
-                                    If (ijp > (left_x_tdj + iov)) And (ijp < (right_x_tdj - iov)) And (ijt > (left_y_tdj + iov)) And (ijt < (right_y_tdj - iov)) Then
+                                    If (ijp > (left_x_tdj + YukaJuhukuMargin)) And (ijp < (right_x_tdj - YukaJuhukuMargin)) And (ijt > (left_y_tdj + YukaJuhukuMargin)) And (ijt < (right_y_tdj - YukaJuhukuMargin)) Then
                                         mh.YukaJuhukuUMU = True
                                         GoTo sukipu0
                                     End If
@@ -369,20 +369,20 @@ Partial Public Class maincad
                                     End If
 
                                     ' Each box corner is tested against the candidate shrunk by
-                                    ' iov on every side.
-                                    If (left_x_tdj > (ijn + iov)) And (left_x_tdj < (ijp - iov)) And (left_y_tdj > (ijr + iov)) And (left_y_tdj < (ijt - iov)) Then
+                                    ' YukaJuhukuMargin on every side.
+                                    If (left_x_tdj > (ijn + YukaJuhukuMargin)) And (left_x_tdj < (ijp - YukaJuhukuMargin)) And (left_y_tdj > (ijr + YukaJuhukuMargin)) And (left_y_tdj < (ijt - YukaJuhukuMargin)) Then
                                         mh.YukaJuhukuUMU = True
                                         GoTo sukipu0
                                     End If
-                                    If (left_x_tdj > (ijn + iov)) And (left_x_tdj < (ijp - iov)) And (right_y_tdj > (ijr + iov)) And (right_y_tdj < (ijt - iov)) Then
+                                    If (left_x_tdj > (ijn + YukaJuhukuMargin)) And (left_x_tdj < (ijp - YukaJuhukuMargin)) And (right_y_tdj > (ijr + YukaJuhukuMargin)) And (right_y_tdj < (ijt - YukaJuhukuMargin)) Then
                                         mh.YukaJuhukuUMU = True
                                         GoTo sukipu0
                                     End If
-                                    If (right_x_tdj > (ijn + iov)) And (right_x_tdj < (ijp - iov)) And (left_y_tdj > (ijr + iov)) And (left_y_tdj < (ijt - iov)) Then
+                                    If (right_x_tdj > (ijn + YukaJuhukuMargin)) And (right_x_tdj < (ijp - YukaJuhukuMargin)) And (left_y_tdj > (ijr + YukaJuhukuMargin)) And (left_y_tdj < (ijt - YukaJuhukuMargin)) Then
                                         mh.YukaJuhukuUMU = True
                                         GoTo sukipu0
                                     End If
-                                    If (right_x_tdj > (ijn + iov)) And (right_x_tdj < (ijp - iov)) And (right_y_tdj > (ijr + iov)) And (right_y_tdj < (ijt - iov)) Then
+                                    If (right_x_tdj > (ijn + YukaJuhukuMargin)) And (right_x_tdj < (ijp - YukaJuhukuMargin)) And (right_y_tdj > (ijr + YukaJuhukuMargin)) And (right_y_tdj < (ijt - YukaJuhukuMargin)) Then
                                         mh.YukaJuhukuUMU = True
                                         GoTo sukipu0
                                     End If
@@ -390,28 +390,28 @@ Partial Public Class maincad
                                 ElseIf (ijx = 0 And mh.WorkStyle = 35 And mh.SutiNyurokuData(16) = 0 And mh.SutiNyurokuData(17) <> 0) Or ijx = 42 Then
 
                                     ' Explicit-corner rectangle: each of the four corners is
-                                    ' tested inclusively against the box shrunk by iov, so a
+                                    ' tested inclusively against the box shrunk by YukaJuhukuMargin, so a
                                     ' corner exactly one unit inside an edge conflicts.
-                                    If (ijn >= left_x_tdj + iov) And (ijn <= right_x_tdj - iov) And (ijr >= left_y_tdj + iov) And (ijr <= right_y_tdj - iov) Then
+                                    If (ijn >= left_x_tdj + YukaJuhukuMargin) And (ijn <= right_x_tdj - YukaJuhukuMargin) And (ijr >= left_y_tdj + YukaJuhukuMargin) And (ijr <= right_y_tdj - YukaJuhukuMargin) Then
                                         mh.YukaJuhukuUMU = True
                                         GoTo sukipu0
                                     End If
-                                    If (ijv > left_x_tdj) And (ijv < right_x_tdj) And (ijw > left_y_tdj) And (ijw < right_y_tdj) Then
-                                        mh.YukaJuhukuUMU = True
-                                        GoTo sukipu0
-                                    End If
-
-                                    If (ijo >= left_x_tdj + iov) And (ijo <= right_x_tdj - iov) And (ijs >= left_y_tdj + iov) And (ijs <= right_y_tdj - iov) Then
+                                    If (YukaJuhukuTestX > left_x_tdj) And (YukaJuhukuTestX < right_x_tdj) And (YukaJuhukuTestY > left_y_tdj) And (YukaJuhukuTestY < right_y_tdj) Then
                                         mh.YukaJuhukuUMU = True
                                         GoTo sukipu0
                                     End If
 
-                                    If (ijp >= left_x_tdj + iov) And (ijp <= right_x_tdj - iov) And (ijt >= left_y_tdj + iov) And (ijt <= right_y_tdj - iov) Then
+                                    If (ijo >= left_x_tdj + YukaJuhukuMargin) And (ijo <= right_x_tdj - YukaJuhukuMargin) And (ijs >= left_y_tdj + YukaJuhukuMargin) And (ijs <= right_y_tdj - YukaJuhukuMargin) Then
                                         mh.YukaJuhukuUMU = True
                                         GoTo sukipu0
                                     End If
 
-                                    If (ijq >= left_x_tdj + iov) And (ijq <= right_x_tdj - iov) And (iju >= left_y_tdj + iov) And (iju <= right_y_tdj - iov) Then
+                                    If (ijp >= left_x_tdj + YukaJuhukuMargin) And (ijp <= right_x_tdj - YukaJuhukuMargin) And (ijt >= left_y_tdj + YukaJuhukuMargin) And (ijt <= right_y_tdj - YukaJuhukuMargin) Then
+                                        mh.YukaJuhukuUMU = True
+                                        GoTo sukipu0
+                                    End If
+
+                                    If (ijq >= left_x_tdj + YukaJuhukuMargin) And (ijq <= right_x_tdj - YukaJuhukuMargin) And (iju >= left_y_tdj + YukaJuhukuMargin) And (iju <= right_y_tdj - YukaJuhukuMargin) Then
                                         mh.YukaJuhukuUMU = True
                                         GoTo sukipu0
                                     End If
@@ -425,24 +425,24 @@ Partial Public Class maincad
                                         GoTo sukipu0
                                     End If
 
-                                    If (ijv > left_x_tdj) And (ijv < right_x_tdj) And (ijw > left_y_tdj) And (ijw < right_y_tdj) Then
+                                    If (YukaJuhukuTestX > left_x_tdj) And (YukaJuhukuTestX < right_x_tdj) And (YukaJuhukuTestY > left_y_tdj) And (YukaJuhukuTestY < right_y_tdj) Then
                                         mh.YukaJuhukuUMU = True
                                         GoTo sukipu0
                                     End If
 
                                     ' Each vertex is then tested strictly against the box shrunk
-                                    ' by iov.
-                                    If (ino(0) > (left_x_tdj + iov)) And (ino(0) < (right_x_tdj - iov)) And (inp(0) > (left_y_tdj + iov)) And (inp(0) < (right_y_tdj - iov)) Then
+                                    ' by YukaJuhukuMargin.
+                                    If (ino(0) > (left_x_tdj + YukaJuhukuMargin)) And (ino(0) < (right_x_tdj - YukaJuhukuMargin)) And (inp(0) > (left_y_tdj + YukaJuhukuMargin)) And (inp(0) < (right_y_tdj - YukaJuhukuMargin)) Then
                                         mh.YukaJuhukuUMU = True
                                         GoTo sukipu0
                                     End If
 
-                                    If (ino(1) > (left_x_tdj + iov)) And (ino(1) < (right_x_tdj - iov)) And (inp(1) > (left_y_tdj + iov)) And (inp(1) < (right_y_tdj - iov)) Then
+                                    If (ino(1) > (left_x_tdj + YukaJuhukuMargin)) And (ino(1) < (right_x_tdj - YukaJuhukuMargin)) And (inp(1) > (left_y_tdj + YukaJuhukuMargin)) And (inp(1) < (right_y_tdj - YukaJuhukuMargin)) Then
                                         mh.YukaJuhukuUMU = True
                                         GoTo sukipu0
                                     End If
 
-                                    If (ino(2) > (left_x_tdj + iov)) And (ino(2) < (right_x_tdj - iov)) And (inp(2) > (left_y_tdj + iov)) And (inp(2) < (right_y_tdj - iov)) Then
+                                    If (ino(2) > (left_x_tdj + YukaJuhukuMargin)) And (ino(2) < (right_x_tdj - YukaJuhukuMargin)) And (inp(2) > (left_y_tdj + YukaJuhukuMargin)) And (inp(2) < (right_y_tdj - YukaJuhukuMargin)) Then
                                         mh.YukaJuhukuUMU = True
                                         GoTo sukipu0
                                     End If
@@ -536,12 +536,12 @@ Partial Public Class maincad
 
         ' The checks run in this fixed order, and each one runs only while no conflict has been
         ' flagged.
-        Call tdk()
+        Call CheckYukaJuhukuInSankaku()
         If mh.YukaJuhukuUMU Then
             GoTo sukipu0
         End If
 
-        Call tdl()      ''二点の位置の床欠損根太設定
+        Call CheckYukaJuhukuEdgeCross()      ''二点の位置の床欠損根太設定
         If mh.YukaJuhukuUMU Then
             GoTo sukipu0
         End If

@@ -5,11 +5,11 @@ Partial Public Class maincad
 
 #Region "床重なりチェック関数（梁なし）"
     ''' <summary>
-    ''' Tests whether the point (ijv, ijw) lies inside any triangle drawn with type 5 or 51 lines on
+    ''' Tests whether the point (YukaJuhukuTestX, YukaJuhukuTestY) lies inside any triangle drawn with type 5 or 51 lines on
     ''' the current storey, by crossing each triangle with a horizontal line through that point. In
     ''' WorkStyle 3 it also tests whether a triangle vertex lies inside the rectangle.
     ''' </summary>
-    Private Sub tdk()
+    Private Sub CheckYukaJuhukuInSankaku()
 
         Dim i, k, kcnt, kmin, kmax, kint, kx, jp, ju As Integer
         Dim ks, kw As Object
@@ -35,7 +35,7 @@ Partial Public Class maincad
         End If
 
         'X方向チェック数：オプションバーのチェック数
-        ioe = Int(main_bord.Width / ma.mh.scaleFactor)
+        BoardPlanWidth = Int(main_bord.Width / ma.mh.scaleFactor)
 
         'YUKA用
         kmin = -100000
@@ -109,15 +109,15 @@ Partial Public Class maincad
                         End If
 
                         tiisaix = kmin '仮想的に、無限の長さの線分との交点チェック
-                        tiisaiy = ijw
+                        tiisaiy = YukaJuhukuTestY
                         deltaix = kmax
-                        deltaiy = ijw
+                        deltaiy = YukaJuhukuTestY
 
                         dele1 = deltaix - tiisaix
                         dele2 = deltaiy - tiisaiy
 
-                        ' The scan line runs from (-100000, ijw) to (100000, ijw), so XA is 0, XB
-                        ' is 200000 and XC is -200000 × ijw. The line is therefore y = ijw, and
+                        ' The scan line runs from (-100000, YukaJuhukuTestY) to (100000, YukaJuhukuTestY), so XA is 0, XB
+                        ' is 200000 and XC is -200000 × YukaJuhukuTestY. The line is therefore y = YukaJuhukuTestY, and
                         ' its end points only fix its direction.
                         XA = -dele2
                         XB = dele1
@@ -201,19 +201,19 @@ NextFunc1:
                                     If (X1(0) < X1(1)) Then
 
                                         ' The two crossings bound the triangle's span on the scan
-                                        ' line, and ijv must lie strictly inside that span with
-                                        ' iov cleared at both ends. With crossings at 10 and 50
-                                        ' and iov 2, ijv must be in (12, 48).
-                                        If ijv > (X1(0) + iov) And _
-                                            ijv < (X1(1) - iov) Then
+                                        ' line, and YukaJuhukuTestX must lie strictly inside that span with
+                                        ' YukaJuhukuMargin cleared at both ends. With crossings at 10 and 50
+                                        ' and YukaJuhukuMargin 2, YukaJuhukuTestX must be in (12, 48).
+                                        If YukaJuhukuTestX > (X1(0) + YukaJuhukuMargin) And _
+                                            YukaJuhukuTestX < (X1(1) - YukaJuhukuMargin) Then
                                             ma.mh.YukaJuhukuUMU = True
                                             Exit Sub
                                         Else
                                             Exit For
                                         End If
                                     Else
-                                        If ijv < (X1(0) - iov) And _
-                                            ijv > (X1(1) + iov) Then
+                                        If YukaJuhukuTestX < (X1(0) - YukaJuhukuMargin) And _
+                                            YukaJuhukuTestX > (X1(1) + YukaJuhukuMargin) Then
                                             ma.mh.YukaJuhukuUMU = True
                                             Exit Sub
 
@@ -242,7 +242,7 @@ Nextkc:
     ''' Intersects each edge of the outline being placed with every type 2, 21, 5 or 51 line on the
     ''' current storey. A crossing strictly inside both segments sets YukaJuhukuUMU.
     ''' </summary>
-    Private Sub tdl()
+    Private Sub CheckYukaJuhukuEdgeCross()
 
         Dim i, j As Integer
         Dim L1p, L1q, L2p, L2q As Double   'LineのPoint
@@ -423,17 +423,17 @@ Nextkc:
                     XC2 = Fix(((XB * YC - YB * XC) / YN * 10)) / 10
                     YYC = Fix(((YA * XC - XA * YC) / YN * 10)) / 10
 
-                    ' The crossing must fall strictly inside each segment with iov trimmed from
-                    ' both ends. For an edge from x = 0 to 100 and iov 5, XC2 must be in (5, 95).
+                    ' The crossing must fall strictly inside each segment with YukaJuhukuMargin trimmed from
+                    ' both ends. For an edge from x = 0 to 100 and YukaJuhukuMargin 5, XC2 must be in (5, 95).
                     ' An axis along which a segment has no extent is not tested.
                     If outsetX < insetX Then
                         '外処理
-                        If (XC2 <= (outsetX + iov)) Or ((insetX - iov) <= XC2) Then
+                        If (XC2 <= (outsetX + YukaJuhukuMargin)) Or ((insetX - YukaJuhukuMargin) <= XC2) Then
                             GoTo Nextxy
                         End If
                     ElseIf outsetX > insetX Then
-                        If (XC2 <= (insetX + iov)) Or _
-                        ((outsetX - iov) <= XC2) Then
+                        If (XC2 <= (insetX + YukaJuhukuMargin)) Or _
+                        ((outsetX - YukaJuhukuMargin) <= XC2) Then
                             GoTo Nextxy
                         End If
                     End If
@@ -441,13 +441,13 @@ NextX:
 
                     If (outsetY < insetY) Then
                         '外処理
-                        If (YYC <= (outsetY + iov)) Or _
-                           ((insetY - iov) <= YYC) Then
+                        If (YYC <= (outsetY + YukaJuhukuMargin)) Or _
+                           ((insetY - YukaJuhukuMargin) <= YYC) Then
                             GoTo Nextxy
                         End If
                     ElseIf outsetY > insetY Then
-                        If (YYC <= (insetY + iov)) Or _
-                          ((outsetY - iov) <= YYC) Then
+                        If (YYC <= (insetY + YukaJuhukuMargin)) Or _
+                          ((outsetY - YukaJuhukuMargin) <= YYC) Then
                             GoTo Nextxy
                         End If
                     End If
@@ -455,13 +455,13 @@ NextY:
 
                     If (L2p < L1p) Then
                         '外処理
-                        If (XC2 <= (L2p + iov)) Or _
-                            ((L1p - iov) <= XC2) Then
+                        If (XC2 <= (L2p + YukaJuhukuMargin)) Or _
+                            ((L1p - YukaJuhukuMargin) <= XC2) Then
                             GoTo Nextxy
                         End If
                     ElseIf L2p > L1p Then
-                        If (XC2 <= (L1p + iov)) Or _
-                           ((L2p - iov) <= XC2) Then
+                        If (XC2 <= (L1p + YukaJuhukuMargin)) Or _
+                           ((L2p - YukaJuhukuMargin) <= XC2) Then
                             GoTo Nextxy
                         End If
                     End If
@@ -469,13 +469,13 @@ NextL2p:
 
                     If L2q < L1q Then
                         '外処理
-                        If (YYC <= (L2q + iov)) Or _
-                            ((L1q - iov) <= YYC) Then
+                        If (YYC <= (L2q + YukaJuhukuMargin)) Or _
+                            ((L1q - YukaJuhukuMargin) <= YYC) Then
                             GoTo Nextxy
                         End If
                     ElseIf L2q > L1q Then
-                        If (YYC <= (L1q + iov)) Or _
-                           ((L2q - iov) <= YYC) Then
+                        If (YYC <= (L1q + YukaJuhukuMargin)) Or _
+                           ((L2q - YukaJuhukuMargin) <= YYC) Then
                             GoTo Nextxy
                         End If
                     End If

@@ -1,7 +1,7 @@
 Partial Class maincad
     Inherits System.Windows.Forms.Form
 
-    Private iov As Object
+    Private YukaJuhukuMargin As Object
 
     Private Sub tdm()
         Dim a1 As Double
@@ -44,7 +44,7 @@ Partial Class maincad
         If (mh.Kaku4Count + mh.Kaku3Count) < 1 Then
             Exit Sub
         End If
-        ioe = Int(main_bord.Width / mh.scaleFactor)
+        BoardPlanWidth = Int(main_bord.Width / mh.scaleFactor)
         ' The scan line is only tested against edge ranges, never against these x limits. They
         ' only set its horizontal direction.
         farLeft = -100000
@@ -140,25 +140,25 @@ Partial Class maincad
                                     If side = 0 Then
                                         If (hitX(0) < hitX(1)) Then
                                             ' The end must lie inside the crossing span, shrunk by
-                                            ' iov on both sides. With crossings at 100 and 500 and
-                                            ' iov 10, only x between 110 and 490 counts.
-                                            If (mh.CadData(lineIndex, 1) > hitX(0) + iov) And (mh.CadData(lineIndex, 1) < hitX(1) - iov) Then
+                                            ' YukaJuhukuMargin on both sides. With crossings at 100 and 500 and
+                                            ' YukaJuhukuMargin 10, only x between 110 and 490 counts.
+                                            If (mh.CadData(lineIndex, 1) > hitX(0) + YukaJuhukuMargin) And (mh.CadData(lineIndex, 1) < hitX(1) - YukaJuhukuMargin) Then
                                                 mh.YukaJuhukuUMU = True
                                                 ' The first overlap ends the whole check. The flag
                                                 ' is only ever set here, never cleared.
                                                 GoTo 950
                                             End If
-                                        ElseIf (mh.CadData(lineIndex, 1) < hitX(0) - iov) And (mh.CadData(lineIndex, 1) > hitX(1) + iov) Then
+                                        ElseIf (mh.CadData(lineIndex, 1) < hitX(0) - YukaJuhukuMargin) And (mh.CadData(lineIndex, 1) > hitX(1) + YukaJuhukuMargin) Then
                                             mh.YukaJuhukuUMU = True
                                             GoTo 950
                                         End If
                                     ElseIf side = 1 Then
                                         If (hitX(0) < hitX(1)) Then
-                                            If (mh.CadData(lineIndex, 3) > hitX(0) + iov) And (mh.CadData(lineIndex, 3) < hitX(1) - iov) Then
+                                            If (mh.CadData(lineIndex, 3) > hitX(0) + YukaJuhukuMargin) And (mh.CadData(lineIndex, 3) < hitX(1) - YukaJuhukuMargin) Then
                                                 mh.YukaJuhukuUMU = True
                                                 GoTo 950
                                             End If
-                                        ElseIf (mh.CadData(lineIndex, 3) < hitX(0) - iov) And (mh.CadData(lineIndex, 3) > hitX(1) + iov) Then
+                                        ElseIf (mh.CadData(lineIndex, 3) < hitX(0) - YukaJuhukuMargin) And (mh.CadData(lineIndex, 3) > hitX(1) + YukaJuhukuMargin) Then
                                             mh.YukaJuhukuUMU = True
                                             GoTo 950
                                         End If

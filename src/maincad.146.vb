@@ -33,7 +33,7 @@ Partial Public Class maincad
         If ijx = 0 And (mh.WorkStyle = 7 Or mh.WorkStyle = 35 And mh.SutiNyurokuData(16) > 0) Then Exit Sub
 
         If mh.Kaku4Count + mh.Kaku3Count < 2 Then Exit Sub
-        ioe = Int(main_bord.Width / mh.scaleFactor)
+        BoardPlanWidth = Int(main_bord.Width / mh.scaleFactor)
         xs = -100000
         xq = 100000
         ' Slot 4 repeats corner 0, so edge xp always runs from slot xp to xp+1 and the outline is
@@ -111,14 +111,14 @@ rit:
                     If xh = 2 Then
                         If ghh(0) < ghh(1) Then
                             ' An overlap needs CadData(ijk, 1) strictly between the two crossings,
-                            ' with a margin of iov on each side. Otherwise the next stored line is
+                            ' with a margin of YukaJuhukuMargin on each side. Otherwise the next stored line is
                             ' tried.
-                            If Not (mh.CadData(ijk, 1) > ghh(0) + iov And mh.CadData(ijk, 1) < ghh(1) - iov) Then Exit Do
+                            If Not (mh.CadData(ijk, 1) > ghh(0) + YukaJuhukuMargin And mh.CadData(ijk, 1) < ghh(1) - YukaJuhukuMargin) Then Exit Do
                             mh.YukaJuhukuUMU = True
                             GoTo fin
                         End If
                         ' Same test for crossings found right to left.
-                        If mh.CadData(ijk, 1) < ghh(0) - iov And mh.CadData(ijk, 1) > ghh(1) + iov Then
+                        If mh.CadData(ijk, 1) < ghh(0) - YukaJuhukuMargin And mh.CadData(ijk, 1) > ghh(1) + YukaJuhukuMargin Then
                             mh.YukaJuhukuUMU = True
                             GoTo fin
                         End If

@@ -5,7 +5,7 @@ Partial Public Class maincad
     ''' Stores the share of upper-floor points that sit on a lower-floor point. Index 1 compares
     ''' CadData(i, 8) = 2 against 1, index 2 compares 3 against 2, and index 0 is only ever reset.
     ''' </summary>
-    Private Sub tdq() '重複チェック
+    Private Sub CalcTyokaHasiraRitu() '重複チェック
         Dim i, j As Integer
         Dim a2 As Object
         Dim gx1, gy1 As Single

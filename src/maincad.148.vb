@@ -7,7 +7,7 @@ Partial Public Class maincad
     ''' wall directly under it. Index 1 holds floor 2 over floor 1, index 2 holds floor 3 over floor
     ''' 2, and index 0 is only ever reset.
     ''' </summary>
-    Private Sub tdr()
+    Private Sub CalcTyokaKabeRitu()
 
         Dim i As Integer
 

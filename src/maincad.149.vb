@@ -2,14 +2,14 @@ Imports Microsoft.VisualBasic.CompilerServices
 
 Partial Public Class maincad
     Inherits Form
-    Private iql As Single
+    Private KadoPointX As Single
 
     ''' <summary>
     ''' For each storey, finds grid intersections where one or three surrounding corner points lie
     ''' in a type-2 rectangle or type-5 triangle. These are stored in SumiKadoData, and corners
     ''' lacking type-4 walls of 900 or more on both or one side are counted.
     ''' </summary>
-    Private Sub tds()
+    Private Sub CalcSumiKadoData()
         ' kado, chkOk, chkOk2, kadoMuki and the Rect bounds are Object, so comparisons and
         ' arithmetic on them are late bound.
         Dim kado, chkOk, chkOk2, kadoMuki As Object
@@ -60,12 +60,12 @@ Partial Public Class maincad
             For tCount = 0 To ListBox3.Items.Count - 1
                 ' Entries are decoded as (value - 500000) / 10. For example, "512000" gives 1200
                 ' and "497000" gives -300.
-                iqm = (Val(ListBox3.Items(tCount).ToString) - 500000) / 10
+                KadoPointY = (Val(ListBox3.Items(tCount).ToString) - 500000) / 10
                 ' ListBox4 is read only after S座標選択処理2() has run for this row.
                 S座標選択処理2()
                 For tCount2 = 0 To ListBox4.Items.Count - 1
 
-                    iql = (Val(ListBox4.Items(tCount2).ToString) - 500000) / 10
+                    KadoPointX = (Val(ListBox4.Items(tCount2).ToString) - 500000) / 10
 
                     kadoStr = ""
 
@@ -74,17 +74,17 @@ Partial Public Class maincad
                     For kado = 1 To 4
 
                         If kado = 1 Then
-                            x0 = iql - 300
-                            y0 = iqm - 300
+                            x0 = KadoPointX - 300
+                            y0 = KadoPointY - 300
                         ElseIf kado = 2 Then
-                            x0 = iql - 300
-                            y0 = iqm + 300
+                            x0 = KadoPointX - 300
+                            y0 = KadoPointY + 300
                         ElseIf kado = 3 Then
-                            x0 = iql + 300
-                            y0 = iqm + 300
+                            x0 = KadoPointX + 300
+                            y0 = KadoPointY + 300
                         ElseIf kado = 4 Then
-                            x0 = iql + 300
-                            y0 = iqm - 300
+                            x0 = KadoPointX + 300
+                            y0 = KadoPointY - 300
                         End If
                         RectX1 = 0 : RectX2 = 0 : RectY1 = 0 : RectY2 = 0
 
@@ -299,7 +299,7 @@ LOOP1:
                         ' Row layout: column 0 is x, column 1 is y, column 2 is the corner count,
                         ' and columns 3 onward hold the digits. Example: kadoStr "124" stores 3,
                         ' 1, 2, 4 in columns 2 to 5.
-                        ma.mh.SumiKadoData(ma.mh.SumiKadoCount, 0) = iql : ma.mh.SumiKadoData(ma.mh.SumiKadoCount, 1) = iqm
+                        ma.mh.SumiKadoData(ma.mh.SumiKadoCount, 0) = KadoPointX : ma.mh.SumiKadoData(ma.mh.SumiKadoCount, 1) = KadoPointY
                         ma.mh.SumiKadoData(ma.mh.SumiKadoCount, 2) = Len(kadoStr)
                         For i = 1 To Len(kadoStr)
                             ma.mh.SumiKadoData(ma.mh.SumiKadoCount, i + 2) = Mid(kadoStr, i, 1)

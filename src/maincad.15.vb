@@ -10,7 +10,7 @@ Partial Public Class maincad
     Private Sub ToolStrip標準_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStrip開く.Click, ToolStrip再表示.Click, ToolStrip戻る.Click, ToolStrip標準.Click, ToolStrip拡大１.Click, ToolStrip縮小.Click, ToolStrip拡大２.Click, ToolStrip上移動.Click, ToolStrip下移動.Click, ToolStrip左移動.Click, ToolStrip右移動.Click
         Dim リドロー禁止 As Boolean
         ' 始点X and 始点Y turn ptStart from board pixels back into plan units using the old factor and
-        ' the old ioe and iof. This must run before any case changes scaleFactor, because the zoom
+        ' the old BoardPlanWidth and BoardPlanHeight. This must run before any case changes scaleFactor, because the zoom
         ' cases map the same plan point back with the new factor. For example, factor 0.02,
         ' ptStart.X 100 and 左端X -20000 give 始点X -15000. At factor 0.025 with 左端X -16000, ptStart.X
         ' then becomes 25.
@@ -25,8 +25,8 @@ Partial Public Class maincad
         始点X = 0
         始点Y = 0
         Dim 左端X As Integer
-        左端X = Int((-ioe) / 2 - ioe * ma.mh.GentenX)
-        上端Y = Int(iof / 2 + iof * ma.mh.GentenY)
+        左端X = Int((-BoardPlanWidth) / 2 - BoardPlanWidth * ma.mh.GentenX)
+        上端Y = Int(BoardPlanHeight / 2 + BoardPlanHeight * ma.mh.GentenY)
         始点X = ma.mh.ptStart.X / ma.mh.scaleFactor + 左端X
         始点Y = -ma.mh.ptStart.Y / ma.mh.scaleFactor + 上端Y
 
@@ -86,8 +86,8 @@ Partial Public Class maincad
                 リドロー禁止 = True
 
             Case 6
-                ' tgw handles this button on its own, and no redraw follows here.
-                Call tgw()
+                ' UndoLastStep handles this button on its own, and no redraw follows here.
+                Call UndoLastStep()
                 Exit Sub
 
             Case 7
@@ -98,21 +98,21 @@ Partial Public Class maincad
                 ma.mh.scaleFactor = (ma.mh.HyojunBairitu * 0.005) + 0.023
 
                 ' Zeroing GentenX and GentenY puts the plan origin at the centre of the board,
-                ' since 左端X becomes -ioe / 2.
+                ' since 左端X becomes -BoardPlanWidth / 2.
                 ma.mh.GentenX = 0
                 ma.mh.GentenY = 0
 
                 Dim i As Integer
                 'スクロールバーの幅を求める
                 If ma.mh.drawFlag = True Then
-                    ioe = main_bord.Width
-                    iof = main_bord.Height
-                    ' ioe and iof become the board size in plan units, so 800 pixels at factor
+                    BoardPlanWidth = main_bord.Width
+                    BoardPlanHeight = main_bord.Height
+                    ' BoardPlanWidth and BoardPlanHeight become the board size in plan units, so 800 pixels at factor
                     ' 0.02 is 40000.
-                    ioe = Int(ioe / ma.mh.scaleFactor)
-                    iof = Int(iof / ma.mh.scaleFactor)
-                    左端X = Int((-ioe) / 2 - ioe * ma.mh.GentenX)
-                    上端Y = Int(iof / 2 + iof * ma.mh.GentenY)
+                    BoardPlanWidth = Int(BoardPlanWidth / ma.mh.scaleFactor)
+                    BoardPlanHeight = Int(BoardPlanHeight / ma.mh.scaleFactor)
+                    左端X = Int((-BoardPlanWidth) / 2 - BoardPlanWidth * ma.mh.GentenX)
+                    上端Y = Int(BoardPlanHeight / 2 + BoardPlanHeight * ma.mh.GentenY)
 
 
                     If ma.mh.WorkStyle = 7 Then
@@ -147,45 +147,45 @@ Partial Public Class maincad
                                 '壁量確認計算
                                 For i = 1 To 4
                                     ' Each imz row i gives one segment, with its start at index
-                                    ' 2i-2 and its end at 2i-1. These points are offset by imi and
-                                    ' imm rather than by the view edges, and Y is negated so that
+                                    ' 2i-2 and its end at 2i-1. These points are offset by DragStartX and
+                                    ' DragStartY rather than by the view edges, and Y is negated so that
                                     ' plan up is screen up. Int rounds down, so a negative
                                     ' coordinate lands one pixel further out. Val gives 0 for text
                                     ' that does not begin with a number.
-                                    ma.mh.ptSakuzu(i * 2 - 2).X = Int((Val(imz(i, 1)) - imi) * ma.mh.scaleFactor)
-                                    ma.mh.ptSakuzu(i * 2 - 2).Y = -Int((Val(imz(i, 2)) - imm) * ma.mh.scaleFactor)
-                                    ma.mh.ptSakuzu(i * 2 - 1).X = Int((Val(imz(i, 3)) - imi) * ma.mh.scaleFactor)
-                                    ma.mh.ptSakuzu(i * 2 - 1).Y = -Int((Val(imz(i, 4)) - imm) * ma.mh.scaleFactor)
+                                    ma.mh.ptSakuzu(i * 2 - 2).X = Int((Val(imz(i, 1)) - DragStartX) * ma.mh.scaleFactor)
+                                    ma.mh.ptSakuzu(i * 2 - 2).Y = -Int((Val(imz(i, 2)) - DragStartY) * ma.mh.scaleFactor)
+                                    ma.mh.ptSakuzu(i * 2 - 1).X = Int((Val(imz(i, 3)) - DragStartX) * ma.mh.scaleFactor)
+                                    ma.mh.ptSakuzu(i * 2 - 1).Y = -Int((Val(imz(i, 4)) - DragStartY) * ma.mh.scaleFactor)
                                 Next
                             Else
                                 '床倍率計算
                                 For i = 1 To 3
-                                    ma.mh.ptSakuzu(i * 2 - 2).X = Int((Val(imz(i, 1)) - imi) * ma.mh.scaleFactor)
-                                    ma.mh.ptSakuzu(i * 2 - 2).Y = -Int((Val(imz(i, 2)) - imm) * ma.mh.scaleFactor)
-                                    ma.mh.ptSakuzu(i * 2 - 1).X = Int((Val(imz(i, 3)) - imi) * ma.mh.scaleFactor)
-                                    ma.mh.ptSakuzu(i * 2 - 1).Y = -Int((Val(imz(i, 4)) - imm) * ma.mh.scaleFactor)
+                                    ma.mh.ptSakuzu(i * 2 - 2).X = Int((Val(imz(i, 1)) - DragStartX) * ma.mh.scaleFactor)
+                                    ma.mh.ptSakuzu(i * 2 - 2).Y = -Int((Val(imz(i, 2)) - DragStartY) * ma.mh.scaleFactor)
+                                    ma.mh.ptSakuzu(i * 2 - 1).X = Int((Val(imz(i, 3)) - DragStartX) * ma.mh.scaleFactor)
+                                    ma.mh.ptSakuzu(i * 2 - 1).Y = -Int((Val(imz(i, 4)) - DragStartY) * ma.mh.scaleFactor)
                                 Next
                             End If
                         Else
                             ' Here ina rows are read, so ptSakuzu must hold at least 2 * ina
                             ' points.
                             For i = 1 To ina
-                                ma.mh.ptSakuzu(i * 2 - 2).X = Int((Val(imz(i, 1)) - imi) * ma.mh.scaleFactor)
-                                ma.mh.ptSakuzu(i * 2 - 2).Y = -Int((Val(imz(i, 2)) - imm) * ma.mh.scaleFactor)
-                                ma.mh.ptSakuzu(i * 2 - 1).X = Int((Val(imz(i, 3)) - imi) * ma.mh.scaleFactor)
-                                ma.mh.ptSakuzu(i * 2 - 1).Y = -Int((Val(imz(i, 4)) - imm) * ma.mh.scaleFactor)
+                                ma.mh.ptSakuzu(i * 2 - 2).X = Int((Val(imz(i, 1)) - DragStartX) * ma.mh.scaleFactor)
+                                ma.mh.ptSakuzu(i * 2 - 2).Y = -Int((Val(imz(i, 2)) - DragStartY) * ma.mh.scaleFactor)
+                                ma.mh.ptSakuzu(i * 2 - 1).X = Int((Val(imz(i, 3)) - DragStartX) * ma.mh.scaleFactor)
+                                ma.mh.ptSakuzu(i * 2 - 1).Y = -Int((Val(imz(i, 4)) - DragStartY) * ma.mh.scaleFactor)
                             Next
                         End If
                         ma.mh.ptStart.X = (始点X - 左端X) * ma.mh.scaleFactor
                         ma.mh.ptStart.Y = (上端Y - 始点Y) * ma.mh.scaleFactor
                     ElseIf ma.mh.WorkStyle = 18 Then
-                        ' Row imv of CadData gives the two ends in columns 1 to 4, stored as text
+                        ' Row PickedCadRow of CadData gives the two ends in columns 1 to 4, stored as text
                         ' and read through Val.
-                        ipf.X = Int((Val(ma.mh.CadData(imv, 1)) - 左端X) * ma.mh.scaleFactor)
-                        ipf.Y = Int((上端Y - Val(ma.mh.CadData(imv, 2))) * ma.mh.scaleFactor)
+                        ipf.X = Int((Val(ma.mh.CadData(PickedCadRow, 1)) - 左端X) * ma.mh.scaleFactor)
+                        ipf.Y = Int((上端Y - Val(ma.mh.CadData(PickedCadRow, 2))) * ma.mh.scaleFactor)
                         ipf = main_bord.PointToScreen(ipf)
-                        ipg.X = Int((Val(ma.mh.CadData(imv, 3)) - 左端X) * ma.mh.scaleFactor)
-                        ipg.Y = Int((上端Y - Val(ma.mh.CadData(imv, 4))) * ma.mh.scaleFactor)
+                        ipg.X = Int((Val(ma.mh.CadData(PickedCadRow, 3)) - 左端X) * ma.mh.scaleFactor)
+                        ipg.Y = Int((上端Y - Val(ma.mh.CadData(PickedCadRow, 4))) * ma.mh.scaleFactor)
                         ipg = main_bord.PointToScreen(ipg)
                     ElseIf ma.mh.WorkStyle = 21 Or ma.mh.WorkStyle = 22 Or ma.mh.WorkStyle = 31 Then
                         ipe.X = (ma.mh.TakakuX(1) - 左端X) * ma.mh.scaleFactor
@@ -251,13 +251,13 @@ Partial Public Class maincad
                 Dim i As Integer
                 'スクロールバーの幅を求める
                 If ma.mh.drawFlag = True Then
-                    ioe = main_bord.Width
-                    iof = main_bord.Height
+                    BoardPlanWidth = main_bord.Width
+                    BoardPlanHeight = main_bord.Height
 
-                    ioe = Int(ioe / ma.mh.scaleFactor)
-                    iof = Int(iof / ma.mh.scaleFactor)
-                    左端X = Int((-ioe) / 2 - ioe * ma.mh.GentenX)
-                    上端Y = Int(iof / 2 + iof * ma.mh.GentenY)
+                    BoardPlanWidth = Int(BoardPlanWidth / ma.mh.scaleFactor)
+                    BoardPlanHeight = Int(BoardPlanHeight / ma.mh.scaleFactor)
+                    左端X = Int((-BoardPlanWidth) / 2 - BoardPlanWidth * ma.mh.GentenX)
+                    上端Y = Int(BoardPlanHeight / 2 + BoardPlanHeight * ma.mh.GentenY)
 
                     If ma.mh.WorkStyle = 7 Then
 
@@ -286,36 +286,36 @@ Partial Public Class maincad
                             If ma.mh.SutiNyurokuData(16) = 0 Then
                                 '壁量確認計算
                                 For i = 1 To 4
-                                    ma.mh.ptSakuzu(i * 2 - 2).X = Int((Val(imz(i, 1)) - imi) * ma.mh.scaleFactor)
-                                    ma.mh.ptSakuzu(i * 2 - 2).Y = -Int((Val(imz(i, 2)) - imm) * ma.mh.scaleFactor)
-                                    ma.mh.ptSakuzu(i * 2 - 1).X = Int((Val(imz(i, 3)) - imi) * ma.mh.scaleFactor)
-                                    ma.mh.ptSakuzu(i * 2 - 1).Y = -Int((Val(imz(i, 4)) - imm) * ma.mh.scaleFactor)
+                                    ma.mh.ptSakuzu(i * 2 - 2).X = Int((Val(imz(i, 1)) - DragStartX) * ma.mh.scaleFactor)
+                                    ma.mh.ptSakuzu(i * 2 - 2).Y = -Int((Val(imz(i, 2)) - DragStartY) * ma.mh.scaleFactor)
+                                    ma.mh.ptSakuzu(i * 2 - 1).X = Int((Val(imz(i, 3)) - DragStartX) * ma.mh.scaleFactor)
+                                    ma.mh.ptSakuzu(i * 2 - 1).Y = -Int((Val(imz(i, 4)) - DragStartY) * ma.mh.scaleFactor)
                                 Next
                             Else
                                 '床倍率計算
                                 For i = 1 To 3
-                                    ma.mh.ptSakuzu(i * 2 - 2).X = Int((Val(imz(i, 1)) - imi) * ma.mh.scaleFactor)
-                                    ma.mh.ptSakuzu(i * 2 - 2).Y = -Int((Val(imz(i, 2)) - imm) * ma.mh.scaleFactor)
-                                    ma.mh.ptSakuzu(i * 2 - 1).X = Int((Val(imz(i, 3)) - imi) * ma.mh.scaleFactor)
-                                    ma.mh.ptSakuzu(i * 2 - 1).Y = -Int((Val(imz(i, 4)) - imm) * ma.mh.scaleFactor)
+                                    ma.mh.ptSakuzu(i * 2 - 2).X = Int((Val(imz(i, 1)) - DragStartX) * ma.mh.scaleFactor)
+                                    ma.mh.ptSakuzu(i * 2 - 2).Y = -Int((Val(imz(i, 2)) - DragStartY) * ma.mh.scaleFactor)
+                                    ma.mh.ptSakuzu(i * 2 - 1).X = Int((Val(imz(i, 3)) - DragStartX) * ma.mh.scaleFactor)
+                                    ma.mh.ptSakuzu(i * 2 - 1).Y = -Int((Val(imz(i, 4)) - DragStartY) * ma.mh.scaleFactor)
                                 Next
                             End If
                         Else
                             For i = 1 To ina
-                                ma.mh.ptSakuzu(i * 2 - 2).X = Int((Val(imz(i, 1)) - imi) * ma.mh.scaleFactor)
-                                ma.mh.ptSakuzu(i * 2 - 2).Y = -Int((Val(imz(i, 2)) - imm) * ma.mh.scaleFactor)
-                                ma.mh.ptSakuzu(i * 2 - 1).X = Int((Val(imz(i, 3)) - imi) * ma.mh.scaleFactor)
-                                ma.mh.ptSakuzu(i * 2 - 1).Y = -Int((Val(imz(i, 4)) - imm) * ma.mh.scaleFactor)
+                                ma.mh.ptSakuzu(i * 2 - 2).X = Int((Val(imz(i, 1)) - DragStartX) * ma.mh.scaleFactor)
+                                ma.mh.ptSakuzu(i * 2 - 2).Y = -Int((Val(imz(i, 2)) - DragStartY) * ma.mh.scaleFactor)
+                                ma.mh.ptSakuzu(i * 2 - 1).X = Int((Val(imz(i, 3)) - DragStartX) * ma.mh.scaleFactor)
+                                ma.mh.ptSakuzu(i * 2 - 1).Y = -Int((Val(imz(i, 4)) - DragStartY) * ma.mh.scaleFactor)
                             Next
                         End If
                         ma.mh.ptStart.X = (始点X - 左端X) * ma.mh.scaleFactor
                         ma.mh.ptStart.Y = (上端Y - 始点Y) * ma.mh.scaleFactor
                     ElseIf ma.mh.WorkStyle = 18 Then
-                        ipf.X = Int((Val(ma.mh.CadData(imv, 1)) - 左端X) * ma.mh.scaleFactor)
-                        ipf.Y = Int((上端Y - Val(ma.mh.CadData(imv, 2))) * ma.mh.scaleFactor)
+                        ipf.X = Int((Val(ma.mh.CadData(PickedCadRow, 1)) - 左端X) * ma.mh.scaleFactor)
+                        ipf.Y = Int((上端Y - Val(ma.mh.CadData(PickedCadRow, 2))) * ma.mh.scaleFactor)
                         ipf = main_bord.PointToScreen(ipf)
-                        ipg.X = Int((Val(ma.mh.CadData(imv, 3)) - 左端X) * ma.mh.scaleFactor)
-                        ipg.Y = Int((上端Y - Val(ma.mh.CadData(imv, 4))) * ma.mh.scaleFactor)
+                        ipg.X = Int((Val(ma.mh.CadData(PickedCadRow, 3)) - 左端X) * ma.mh.scaleFactor)
+                        ipg.Y = Int((上端Y - Val(ma.mh.CadData(PickedCadRow, 4))) * ma.mh.scaleFactor)
                         ipg = main_bord.PointToScreen(ipg)
                     ElseIf ma.mh.WorkStyle = 21 Or ma.mh.WorkStyle = 22 Or ma.mh.WorkStyle = 31 Then
                         ipe.X = (ma.mh.TakakuX(1) - 左端X) * ma.mh.scaleFactor
@@ -371,12 +371,12 @@ Partial Public Class maincad
                 Dim i As Integer
                 'スクロールバーの幅を求める
                 If ma.mh.drawFlag = True Then
-                    ioe = main_bord.Width
-                    iof = main_bord.Height
-                    ioe = Int(ioe / ma.mh.scaleFactor)
-                    iof = Int(iof / ma.mh.scaleFactor)
-                    左端X = Int((-ioe) / 2 - ioe * ma.mh.GentenX)
-                    上端Y = Int(iof / 2 + iof * ma.mh.GentenY)
+                    BoardPlanWidth = main_bord.Width
+                    BoardPlanHeight = main_bord.Height
+                    BoardPlanWidth = Int(BoardPlanWidth / ma.mh.scaleFactor)
+                    BoardPlanHeight = Int(BoardPlanHeight / ma.mh.scaleFactor)
+                    左端X = Int((-BoardPlanWidth) / 2 - BoardPlanWidth * ma.mh.GentenX)
+                    上端Y = Int(BoardPlanHeight / 2 + BoardPlanHeight * ma.mh.GentenY)
 
                     If ma.mh.WorkStyle = 7 Then
                         If ma.mh.Sankaku = 0 Then
@@ -403,36 +403,36 @@ Partial Public Class maincad
                             If ma.mh.SutiNyurokuData(16) = 0 Then
                                 '壁量確認計算
                                 For i = 1 To 4
-                                    ma.mh.ptSakuzu(i * 2 - 2).X = Int((Val(imz(i, 1)) - imi) * ma.mh.scaleFactor)
-                                    ma.mh.ptSakuzu(i * 2 - 2).Y = -Int((Val(imz(i, 2)) - imm) * ma.mh.scaleFactor)
-                                    ma.mh.ptSakuzu(i * 2 - 1).X = Int((Val(imz(i, 3)) - imi) * ma.mh.scaleFactor)
-                                    ma.mh.ptSakuzu(i * 2 - 1).Y = -Int((Val(imz(i, 4)) - imm) * ma.mh.scaleFactor)
+                                    ma.mh.ptSakuzu(i * 2 - 2).X = Int((Val(imz(i, 1)) - DragStartX) * ma.mh.scaleFactor)
+                                    ma.mh.ptSakuzu(i * 2 - 2).Y = -Int((Val(imz(i, 2)) - DragStartY) * ma.mh.scaleFactor)
+                                    ma.mh.ptSakuzu(i * 2 - 1).X = Int((Val(imz(i, 3)) - DragStartX) * ma.mh.scaleFactor)
+                                    ma.mh.ptSakuzu(i * 2 - 1).Y = -Int((Val(imz(i, 4)) - DragStartY) * ma.mh.scaleFactor)
                                 Next
                             Else
                                 '床倍率計算
                                 For i = 1 To 3
-                                    ma.mh.ptSakuzu(i * 2 - 2).X = Int((Val(imz(i, 1)) - imi) * ma.mh.scaleFactor)
-                                    ma.mh.ptSakuzu(i * 2 - 2).Y = -Int((Val(imz(i, 2)) - imm) * ma.mh.scaleFactor)
-                                    ma.mh.ptSakuzu(i * 2 - 1).X = Int((Val(imz(i, 3)) - imi) * ma.mh.scaleFactor)
-                                    ma.mh.ptSakuzu(i * 2 - 1).Y = -Int((Val(imz(i, 4)) - imm) * ma.mh.scaleFactor)
+                                    ma.mh.ptSakuzu(i * 2 - 2).X = Int((Val(imz(i, 1)) - DragStartX) * ma.mh.scaleFactor)
+                                    ma.mh.ptSakuzu(i * 2 - 2).Y = -Int((Val(imz(i, 2)) - DragStartY) * ma.mh.scaleFactor)
+                                    ma.mh.ptSakuzu(i * 2 - 1).X = Int((Val(imz(i, 3)) - DragStartX) * ma.mh.scaleFactor)
+                                    ma.mh.ptSakuzu(i * 2 - 1).Y = -Int((Val(imz(i, 4)) - DragStartY) * ma.mh.scaleFactor)
                                 Next
                             End If
                         Else
                             For i = 1 To ina
-                                ma.mh.ptSakuzu(i * 2 - 2).X = Int((Val(imz(i, 1)) - imi) * ma.mh.scaleFactor)
-                                ma.mh.ptSakuzu(i * 2 - 2).Y = -Int((Val(imz(i, 2)) - imm) * ma.mh.scaleFactor)
-                                ma.mh.ptSakuzu(i * 2 - 1).X = Int((Val(imz(i, 3)) - imi) * ma.mh.scaleFactor)
-                                ma.mh.ptSakuzu(i * 2 - 1).Y = -Int((Val(imz(i, 4)) - imm) * ma.mh.scaleFactor)
+                                ma.mh.ptSakuzu(i * 2 - 2).X = Int((Val(imz(i, 1)) - DragStartX) * ma.mh.scaleFactor)
+                                ma.mh.ptSakuzu(i * 2 - 2).Y = -Int((Val(imz(i, 2)) - DragStartY) * ma.mh.scaleFactor)
+                                ma.mh.ptSakuzu(i * 2 - 1).X = Int((Val(imz(i, 3)) - DragStartX) * ma.mh.scaleFactor)
+                                ma.mh.ptSakuzu(i * 2 - 1).Y = -Int((Val(imz(i, 4)) - DragStartY) * ma.mh.scaleFactor)
                             Next
                         End If
                         ma.mh.ptStart.X = (始点X - 左端X) * ma.mh.scaleFactor
                         ma.mh.ptStart.Y = (上端Y - 始点Y) * ma.mh.scaleFactor
                     ElseIf ma.mh.WorkStyle = 18 Then
-                        ipf.X = Int((Val(ma.mh.CadData(imv, 1)) - 左端X) * ma.mh.scaleFactor)
-                        ipf.Y = Int((上端Y - Val(ma.mh.CadData(imv, 2))) * ma.mh.scaleFactor)
+                        ipf.X = Int((Val(ma.mh.CadData(PickedCadRow, 1)) - 左端X) * ma.mh.scaleFactor)
+                        ipf.Y = Int((上端Y - Val(ma.mh.CadData(PickedCadRow, 2))) * ma.mh.scaleFactor)
                         ipf = main_bord.PointToScreen(ipf)
-                        ipg.X = Int((Val(ma.mh.CadData(imv, 3)) - 左端X) * ma.mh.scaleFactor)
-                        ipg.Y = Int((上端Y - Val(ma.mh.CadData(imv, 4))) * ma.mh.scaleFactor)
+                        ipg.X = Int((Val(ma.mh.CadData(PickedCadRow, 3)) - 左端X) * ma.mh.scaleFactor)
+                        ipg.Y = Int((上端Y - Val(ma.mh.CadData(PickedCadRow, 4))) * ma.mh.scaleFactor)
                         ipg = main_bord.PointToScreen(ipg)
                     ElseIf ma.mh.WorkStyle = 21 Or ma.mh.WorkStyle = 22 Or ma.mh.WorkStyle = 31 Then
                         ipe.X = (ma.mh.TakakuX(1) - 左端X) * ma.mh.scaleFactor
@@ -479,12 +479,12 @@ Partial Public Class maincad
                 ' this button goes, and case 12 is its mirror.
                 If ma.mh.IdoKakuninCHK = True Then
                     ma.mh.GentenY = ma.mh.GentenY + 0.1
-                    iof = Int(main_bord.Height / ma.mh.scaleFactor)
+                    BoardPlanHeight = Int(main_bord.Height / ma.mh.scaleFactor)
 
                     ' The new top edge in plan units may not pass 60000. If it would, GentenY is
-                    ' put back and nothing is redrawn. With iof 30000 and GentenY 0.1 the top edge
+                    ' put back and nothing is redrawn. With BoardPlanHeight 30000 and GentenY 0.1 the top edge
                     ' is 15000 + 3000 = 18000.
-                    If Int(iof / 2 + iof * ma.mh.GentenY) > 60000 Then
+                    If Int(BoardPlanHeight / 2 + BoardPlanHeight * ma.mh.GentenY) > 60000 Then
                         ma.mh.GentenY = ma.mh.GentenY - 0.1
                         Exit Sub
                     Else
@@ -501,10 +501,10 @@ Partial Public Class maincad
                     End If
                 Else
                     ma.mh.GentenY = ma.mh.GentenY - 0.1
-                    iof = Int(main_bord.Height / ma.mh.scaleFactor)
+                    BoardPlanHeight = Int(main_bord.Height / ma.mh.scaleFactor)
 
                     ' Moving the other way, the bottom edge may not go below -60000.
-                    If Int(-iof / 2 + iof * ma.mh.GentenY) < -60000 Then
+                    If Int(-BoardPlanHeight / 2 + BoardPlanHeight * ma.mh.GentenY) < -60000 Then
                         ma.mh.GentenY = ma.mh.GentenY + 0.1
                         Exit Sub
                     Else
@@ -522,9 +522,9 @@ Partial Public Class maincad
                 System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
                 If ma.mh.IdoKakuninCHK = True Then
                     ma.mh.GentenY = ma.mh.GentenY - 0.1
-                    iof = Int(main_bord.Height / ma.mh.scaleFactor)
+                    BoardPlanHeight = Int(main_bord.Height / ma.mh.scaleFactor)
 
-                    If Int(-iof / 2 + iof * ma.mh.GentenY) < -60000 Then
+                    If Int(-BoardPlanHeight / 2 + BoardPlanHeight * ma.mh.GentenY) < -60000 Then
                         ma.mh.GentenY = ma.mh.GentenY + 0.1
                         Exit Sub
                     Else
@@ -537,9 +537,9 @@ Partial Public Class maincad
                     End If
                 Else
                     ma.mh.GentenY = ma.mh.GentenY + 0.1
-                    iof = Int(main_bord.Height / ma.mh.scaleFactor)
+                    BoardPlanHeight = Int(main_bord.Height / ma.mh.scaleFactor)
 
-                    If Int(iof / 2 + iof * ma.mh.GentenY) > 60000 Then
+                    If Int(BoardPlanHeight / 2 + BoardPlanHeight * ma.mh.GentenY) > 60000 Then
                         ma.mh.GentenY = ma.mh.GentenY - 0.1
                         Exit Sub
                     Else
@@ -560,8 +560,8 @@ Partial Public Class maincad
                 ' board shift right. The left edge may not go below -60000.
                 If ma.mh.IdoKakuninCHK = True Then
                     ma.mh.GentenX = ma.mh.GentenX + 0.1
-                    ioe = Int(main_bord.Width / ma.mh.scaleFactor)
-                    If Int(-ioe / 2 - ioe * ma.mh.GentenX) < -60000 Then
+                    BoardPlanWidth = Int(main_bord.Width / ma.mh.scaleFactor)
+                    If Int(-BoardPlanWidth / 2 - BoardPlanWidth * ma.mh.GentenX) < -60000 Then
                         ma.mh.GentenX = ma.mh.GentenX - 0.1
                         Exit Sub
                     Else
@@ -574,9 +574,9 @@ Partial Public Class maincad
                     End If
                 Else
                     ma.mh.GentenX = ma.mh.GentenX - 0.1
-                    ioe = Int(main_bord.Width / ma.mh.scaleFactor)
+                    BoardPlanWidth = Int(main_bord.Width / ma.mh.scaleFactor)
                     ' Panning the other way, the right edge may not pass 60000.
-                    If Int(ioe / 2 - ioe * ma.mh.GentenX) > 60000 Then
+                    If Int(BoardPlanWidth / 2 - BoardPlanWidth * ma.mh.GentenX) > 60000 Then
                         ma.mh.GentenX = ma.mh.GentenX + 0.1
                         Exit Sub
                     Else
@@ -594,8 +594,8 @@ Partial Public Class maincad
                 System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
                 If ma.mh.IdoKakuninCHK = True Then
                     ma.mh.GentenX = ma.mh.GentenX - 0.1
-                    ioe = Int(main_bord.Width / ma.mh.scaleFactor)
-                    If Int(ioe / 2 - ioe * ma.mh.GentenX) > 60000 Then
+                    BoardPlanWidth = Int(main_bord.Width / ma.mh.scaleFactor)
+                    If Int(BoardPlanWidth / 2 - BoardPlanWidth * ma.mh.GentenX) > 60000 Then
                         ma.mh.GentenX = ma.mh.GentenX + 0.1
                         Exit Sub
                     Else
@@ -608,8 +608,8 @@ Partial Public Class maincad
                     End If
                 Else
                     ma.mh.GentenX = ma.mh.GentenX + 0.1
-                    ioe = Int(main_bord.Width / ma.mh.scaleFactor)
-                    If Int(-ioe / 2 - ioe * ma.mh.GentenX) < -60000 Then
+                    BoardPlanWidth = Int(main_bord.Width / ma.mh.scaleFactor)
+                    If Int(-BoardPlanWidth / 2 - BoardPlanWidth * ma.mh.GentenX) < -60000 Then
                         ma.mh.GentenX = ma.mh.GentenX - 0.1
                         Exit Sub
                     Else
@@ -651,13 +651,13 @@ Partial Public Class maincad
         If ma.mh.JikuHyoji = 0 Then
 
             ' The full redraw and the labels run only when JikuHyoji is 0. Otherwise only the
-            ' frame view is redrawn by tcr.
+            ' frame view is redrawn by DrawJikugumiView.
             Call GamenSaihyoji()
 
             ' Labels are written after GamenSaihyoji, only for WorkStyle 21, 22 and 31, and for
             ' WorkStyle 7 with Sankaku 1.
             If ma.mh.WorkStyle = 21 Or ma.mh.WorkStyle = 22 Or ma.mh.WorkStyle = 31 Then
-                tox()
+                DrawTakakuPolyline()
             ElseIf ma.mh.WorkStyle = 7 Then
 
                 If ma.mh.Sankaku = 1 Then
@@ -666,7 +666,7 @@ Partial Public Class maincad
                 End If
             End If
         Else
-            tcr()
+            DrawJikugumiView()
         End If
         リドロー禁止 = False
 

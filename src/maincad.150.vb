@@ -1,7 +1,7 @@
 Partial Public Class maincad
     Inherits Form
 
-    Private iqm As Object
+    Private KadoPointY As Object
 
     Private Sub AP終了チェック()
         ' Sets AP終了Chk before exiting so other code can see the shutdown was requested.
@@ -52,9 +52,9 @@ Partial Public Class maincad
         Dim lp, i As Integer
         For lp = 1 To ma.mh.LineCount
             If ma.mh.CadData(lp, 8) = iqn And (ma.mh.CadData(lp, 0) = 2 Or ma.mh.CadData(lp, 0) = 5) Then
-                ' When iqm matches column 2, only column 1 is added, even if column 4 also
+                ' When KadoPointY matches column 2, only column 1 is added, even if column 4 also
                 ' matches.
-                If iqm = ma.mh.CadData(lp, 2) Then
+                If KadoPointY = ma.mh.CadData(lp, 2) Then
                     Dim skj As Integer = 0
                     For i = 0 To ListBox4.Items.Count - 1
                         If (Val(ListBox4.Items(i).ToString) - 500000) / 10 = ma.mh.CadData(lp, 1) Then
@@ -64,7 +64,7 @@ Partial Public Class maincad
                     If skj = 0 Then
                         ListBox4.Items.Add(ma.mh.CadData(lp, 1) * 10 + 500000)
                     End If
-                ElseIf iqm = ma.mh.CadData(lp, 4) Then
+                ElseIf KadoPointY = ma.mh.CadData(lp, 4) Then
                     Dim skj As Integer = 0
                     For i = 0 To ListBox4.Items.Count - 1
                         If (Val(ListBox4.Items(i).ToString) - 500000) / 10 = ma.mh.CadData(lp, 3) Then

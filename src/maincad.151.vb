@@ -7,7 +7,7 @@ Partial Public Class maincad
     ''' and 6 store area outlines edge by edge, and modes 1 and 9 store one line each. Rows are
     ''' indexed from 1 and LineCount never exceeds 1000. Nothing happens unless mh.drawFlag is set.
     ''' </summary>
-    Private Sub tdw()
+    Private Sub StoreDrawnFigure()
 
 
         Dim i, j As Integer
@@ -22,7 +22,7 @@ Partial Public Class maincad
         ' block do; otherwise no later drawing is ever stored.
         If mh.drawFlag = True Then
             mh.drawFlag = False
-            tli()
+            SnapPointByPointStyle()
 
             '床伏図
             If mh.WorkSentakuSyile = 0 Or mh.WorkSentakuSyile = 6 Then
@@ -30,7 +30,7 @@ Partial Public Class maincad
                 ' A nonzero SutiNyurokuData(17) means the shape comes from the four corners in
                 ' SutiNyurokuZahyo, with the first index the corner 0 to 3 and the second 0 for x
                 ' and 1 for y. Otherwise it comes from the rectangle WWxx1, WWyy1, WWxx2, WWyy2.
-                ' Every stored point is offset by imq and imr.
+                ' Every stored point is offset by ClickX and ClickY.
                 If mh.SutiNyurokuData(17) <> 0 Then
                     ' Triangles are only built in mode 0. In mode 6 a nonzero SutiNyurokuData(16)
                     ' still gives a four-edge shape.
@@ -51,80 +51,80 @@ Partial Public Class maincad
 
                                 Select Case i
                                     Case 1
-                                        mh.wxx1 = imq + mh.SutiNyurokuZahyo(0, 0)
-                                        mh.wxx2 = imq + mh.SutiNyurokuZahyo(1, 0)
-                                        mh.wyy1 = imr + mh.SutiNyurokuZahyo(0, 1)
-                                        mh.wyy2 = imr + mh.SutiNyurokuZahyo(1, 1)
+                                        mh.wxx1 = ClickX + mh.SutiNyurokuZahyo(0, 0)
+                                        mh.wxx2 = ClickX + mh.SutiNyurokuZahyo(1, 0)
+                                        mh.wyy1 = ClickY + mh.SutiNyurokuZahyo(0, 1)
+                                        mh.wyy2 = ClickY + mh.SutiNyurokuZahyo(1, 1)
                                     Case 2
-                                        mh.wxx1 = imq + mh.SutiNyurokuZahyo(1, 0)
-                                        mh.wxx2 = imq + mh.SutiNyurokuZahyo(3, 0)
-                                        mh.wyy1 = imr + mh.SutiNyurokuZahyo(1, 1)
-                                        mh.wyy2 = imr + mh.SutiNyurokuZahyo(3, 1)
+                                        mh.wxx1 = ClickX + mh.SutiNyurokuZahyo(1, 0)
+                                        mh.wxx2 = ClickX + mh.SutiNyurokuZahyo(3, 0)
+                                        mh.wyy1 = ClickY + mh.SutiNyurokuZahyo(1, 1)
+                                        mh.wyy2 = ClickY + mh.SutiNyurokuZahyo(3, 1)
                                     Case 3
-                                        mh.wxx1 = imq + mh.SutiNyurokuZahyo(3, 0)
-                                        mh.wxx2 = imq + mh.SutiNyurokuZahyo(0, 0)
-                                        mh.wyy1 = imr + mh.SutiNyurokuZahyo(3, 1)
-                                        mh.wyy2 = imr + mh.SutiNyurokuZahyo(0, 1)
+                                        mh.wxx1 = ClickX + mh.SutiNyurokuZahyo(3, 0)
+                                        mh.wxx2 = ClickX + mh.SutiNyurokuZahyo(0, 0)
+                                        mh.wyy1 = ClickY + mh.SutiNyurokuZahyo(3, 1)
+                                        mh.wyy2 = ClickY + mh.SutiNyurokuZahyo(0, 1)
                                 End Select
 
                             ElseIf mh.SutiNyurokuData(16) = 2 Then
 
                                 Select Case i
                                     Case 1
-                                        mh.wxx1 = imq + mh.SutiNyurokuZahyo(0, 0)
-                                        mh.wxx2 = imq + mh.SutiNyurokuZahyo(2, 0)
-                                        mh.wyy1 = imr + mh.SutiNyurokuZahyo(0, 1)
-                                        mh.wyy2 = imr + mh.SutiNyurokuZahyo(2, 1)
+                                        mh.wxx1 = ClickX + mh.SutiNyurokuZahyo(0, 0)
+                                        mh.wxx2 = ClickX + mh.SutiNyurokuZahyo(2, 0)
+                                        mh.wyy1 = ClickY + mh.SutiNyurokuZahyo(0, 1)
+                                        mh.wyy2 = ClickY + mh.SutiNyurokuZahyo(2, 1)
                                     Case 2
-                                        mh.wxx1 = imq + mh.SutiNyurokuZahyo(2, 0)
-                                        mh.wxx2 = imq + mh.SutiNyurokuZahyo(3, 0)
-                                        mh.wyy1 = imr + mh.SutiNyurokuZahyo(2, 1)
-                                        mh.wyy2 = imr + mh.SutiNyurokuZahyo(3, 1)
+                                        mh.wxx1 = ClickX + mh.SutiNyurokuZahyo(2, 0)
+                                        mh.wxx2 = ClickX + mh.SutiNyurokuZahyo(3, 0)
+                                        mh.wyy1 = ClickY + mh.SutiNyurokuZahyo(2, 1)
+                                        mh.wyy2 = ClickY + mh.SutiNyurokuZahyo(3, 1)
                                     Case 3
-                                        mh.wxx1 = imq + mh.SutiNyurokuZahyo(3, 0)
-                                        mh.wxx2 = imq + mh.SutiNyurokuZahyo(0, 0)
-                                        mh.wyy1 = imr + mh.SutiNyurokuZahyo(3, 1)
-                                        mh.wyy2 = imr + mh.SutiNyurokuZahyo(0, 1)
+                                        mh.wxx1 = ClickX + mh.SutiNyurokuZahyo(3, 0)
+                                        mh.wxx2 = ClickX + mh.SutiNyurokuZahyo(0, 0)
+                                        mh.wyy1 = ClickY + mh.SutiNyurokuZahyo(3, 1)
+                                        mh.wyy2 = ClickY + mh.SutiNyurokuZahyo(0, 1)
                                 End Select
 
                             ElseIf mh.SutiNyurokuData(16) = 3 Then
 
                                 Select Case i
                                     Case 1
-                                        mh.wxx1 = imq + mh.SutiNyurokuZahyo(0, 0)
-                                        mh.wxx2 = imq + mh.SutiNyurokuZahyo(1, 0)
-                                        mh.wyy1 = imr + mh.SutiNyurokuZahyo(0, 1)
-                                        mh.wyy2 = imr + mh.SutiNyurokuZahyo(1, 1)
+                                        mh.wxx1 = ClickX + mh.SutiNyurokuZahyo(0, 0)
+                                        mh.wxx2 = ClickX + mh.SutiNyurokuZahyo(1, 0)
+                                        mh.wyy1 = ClickY + mh.SutiNyurokuZahyo(0, 1)
+                                        mh.wyy2 = ClickY + mh.SutiNyurokuZahyo(1, 1)
                                     Case 2
-                                        mh.wxx1 = imq + mh.SutiNyurokuZahyo(1, 0)
-                                        mh.wxx2 = imq + mh.SutiNyurokuZahyo(2, 0)
-                                        mh.wyy1 = imr + mh.SutiNyurokuZahyo(1, 1)
-                                        mh.wyy2 = imr + mh.SutiNyurokuZahyo(2, 1)
+                                        mh.wxx1 = ClickX + mh.SutiNyurokuZahyo(1, 0)
+                                        mh.wxx2 = ClickX + mh.SutiNyurokuZahyo(2, 0)
+                                        mh.wyy1 = ClickY + mh.SutiNyurokuZahyo(1, 1)
+                                        mh.wyy2 = ClickY + mh.SutiNyurokuZahyo(2, 1)
                                     Case 3
-                                        mh.wxx1 = imq + mh.SutiNyurokuZahyo(2, 0)
-                                        mh.wxx2 = imq + mh.SutiNyurokuZahyo(0, 0)
-                                        mh.wyy1 = imr + mh.SutiNyurokuZahyo(2, 1)
-                                        mh.wyy2 = imr + mh.SutiNyurokuZahyo(0, 1)
+                                        mh.wxx1 = ClickX + mh.SutiNyurokuZahyo(2, 0)
+                                        mh.wxx2 = ClickX + mh.SutiNyurokuZahyo(0, 0)
+                                        mh.wyy1 = ClickY + mh.SutiNyurokuZahyo(2, 1)
+                                        mh.wyy2 = ClickY + mh.SutiNyurokuZahyo(0, 1)
                                 End Select
 
                             ElseIf mh.SutiNyurokuData(16) = 4 Then
 
                                 Select Case i
                                     Case 1
-                                        mh.wxx1 = imq + mh.SutiNyurokuZahyo(1, 0)
-                                        mh.wxx2 = imq + mh.SutiNyurokuZahyo(2, 0)
-                                        mh.wyy1 = imr + mh.SutiNyurokuZahyo(1, 1)
-                                        mh.wyy2 = imr + mh.SutiNyurokuZahyo(2, 1)
+                                        mh.wxx1 = ClickX + mh.SutiNyurokuZahyo(1, 0)
+                                        mh.wxx2 = ClickX + mh.SutiNyurokuZahyo(2, 0)
+                                        mh.wyy1 = ClickY + mh.SutiNyurokuZahyo(1, 1)
+                                        mh.wyy2 = ClickY + mh.SutiNyurokuZahyo(2, 1)
                                     Case 2
-                                        mh.wxx1 = imq + mh.SutiNyurokuZahyo(2, 0)
-                                        mh.wxx2 = imq + mh.SutiNyurokuZahyo(3, 0)
-                                        mh.wyy1 = imr + mh.SutiNyurokuZahyo(2, 1)
-                                        mh.wyy2 = imr + mh.SutiNyurokuZahyo(3, 1)
+                                        mh.wxx1 = ClickX + mh.SutiNyurokuZahyo(2, 0)
+                                        mh.wxx2 = ClickX + mh.SutiNyurokuZahyo(3, 0)
+                                        mh.wyy1 = ClickY + mh.SutiNyurokuZahyo(2, 1)
+                                        mh.wyy2 = ClickY + mh.SutiNyurokuZahyo(3, 1)
                                     Case 3
-                                        mh.wxx1 = imq + mh.SutiNyurokuZahyo(3, 0)
-                                        mh.wxx2 = imq + mh.SutiNyurokuZahyo(1, 0)
-                                        mh.wyy1 = imr + mh.SutiNyurokuZahyo(3, 1)
-                                        mh.wyy2 = imr + mh.SutiNyurokuZahyo(1, 1)
+                                        mh.wxx1 = ClickX + mh.SutiNyurokuZahyo(3, 0)
+                                        mh.wxx2 = ClickX + mh.SutiNyurokuZahyo(1, 0)
+                                        mh.wyy1 = ClickY + mh.SutiNyurokuZahyo(3, 1)
+                                        mh.wyy2 = ClickY + mh.SutiNyurokuZahyo(1, 1)
                                 End Select
 
                             End If
@@ -180,7 +180,7 @@ Partial Public Class maincad
                         mh.HozonCHK = True
 
                         If mh.JuhukuUMUChk = True Then
-                            tdj()
+                            CheckYukaJuhuku()
                         End If
 
                         mfg1 = True
@@ -215,7 +215,7 @@ JUHUKU1:
 
                             mh.YukaJuhukuUMU = False
 
-                            tll()
+                            CompactDrawingTables()
 
                         End If
 
@@ -227,25 +227,25 @@ JUHUKU1:
 
                             Select Case i
                                 Case 1
-                                    mh.wxx1 = imq + mh.SutiNyurokuZahyo(0, 0)
-                                    mh.wxx2 = imq + mh.SutiNyurokuZahyo(1, 0)
-                                    mh.wyy1 = imr + mh.SutiNyurokuZahyo(0, 1)
-                                    mh.wyy2 = imr + mh.SutiNyurokuZahyo(1, 1)
+                                    mh.wxx1 = ClickX + mh.SutiNyurokuZahyo(0, 0)
+                                    mh.wxx2 = ClickX + mh.SutiNyurokuZahyo(1, 0)
+                                    mh.wyy1 = ClickY + mh.SutiNyurokuZahyo(0, 1)
+                                    mh.wyy2 = ClickY + mh.SutiNyurokuZahyo(1, 1)
                                 Case 2
-                                    mh.wxx1 = imq + mh.SutiNyurokuZahyo(1, 0)
-                                    mh.wxx2 = imq + mh.SutiNyurokuZahyo(2, 0)
-                                    mh.wyy1 = imr + mh.SutiNyurokuZahyo(1, 1)
-                                    mh.wyy2 = imr + mh.SutiNyurokuZahyo(2, 1)
+                                    mh.wxx1 = ClickX + mh.SutiNyurokuZahyo(1, 0)
+                                    mh.wxx2 = ClickX + mh.SutiNyurokuZahyo(2, 0)
+                                    mh.wyy1 = ClickY + mh.SutiNyurokuZahyo(1, 1)
+                                    mh.wyy2 = ClickY + mh.SutiNyurokuZahyo(2, 1)
                                 Case 3
-                                    mh.wxx1 = imq + mh.SutiNyurokuZahyo(2, 0)
-                                    mh.wxx2 = imq + mh.SutiNyurokuZahyo(3, 0)
-                                    mh.wyy1 = imr + mh.SutiNyurokuZahyo(2, 1)
-                                    mh.wyy2 = imr + mh.SutiNyurokuZahyo(3, 1)
+                                    mh.wxx1 = ClickX + mh.SutiNyurokuZahyo(2, 0)
+                                    mh.wxx2 = ClickX + mh.SutiNyurokuZahyo(3, 0)
+                                    mh.wyy1 = ClickY + mh.SutiNyurokuZahyo(2, 1)
+                                    mh.wyy2 = ClickY + mh.SutiNyurokuZahyo(3, 1)
                                 Case 4
-                                    mh.wxx1 = imq + mh.SutiNyurokuZahyo(3, 0)
-                                    mh.wxx2 = imq + mh.SutiNyurokuZahyo(0, 0)
-                                    mh.wyy1 = imr + mh.SutiNyurokuZahyo(3, 1)
-                                    mh.wyy2 = imr + mh.SutiNyurokuZahyo(0, 1)
+                                    mh.wxx1 = ClickX + mh.SutiNyurokuZahyo(3, 0)
+                                    mh.wxx2 = ClickX + mh.SutiNyurokuZahyo(0, 0)
+                                    mh.wyy1 = ClickY + mh.SutiNyurokuZahyo(3, 1)
+                                    mh.wyy2 = ClickY + mh.SutiNyurokuZahyo(0, 1)
                             End Select
 
                             mh.YukaJuhukuUMU = False
@@ -321,7 +321,7 @@ JUHUKU1:
                         End If
 
                         If mh.JuhukuUMUChk = True Then
-                            tdj()
+                            CheckYukaJuhuku()
                         End If
 
                         mfg1 = True
@@ -349,7 +349,7 @@ JUHUKU2:
 
                             mh.YukaJuhukuUMU = False
 
-                            tll()
+                            CompactDrawingTables()
 
                         End If
 
@@ -373,80 +373,80 @@ SUMI:
 
                                 Select Case i
                                     Case 1
-                                        mh.wxx1 = imq + mh.WWxx1
-                                        mh.wxx2 = imq + mh.WWxx2
-                                        mh.wyy1 = imr + mh.WWyy2
-                                        mh.wyy2 = imr + mh.WWyy2
+                                        mh.wxx1 = ClickX + mh.WWxx1
+                                        mh.wxx2 = ClickX + mh.WWxx2
+                                        mh.wyy1 = ClickY + mh.WWyy2
+                                        mh.wyy2 = ClickY + mh.WWyy2
                                     Case 2
-                                        mh.wxx1 = imq + mh.WWxx2
-                                        mh.wxx2 = imq + mh.WWxx1
-                                        mh.wyy1 = imr + mh.WWyy2
-                                        mh.wyy2 = imr + mh.WWyy1
+                                        mh.wxx1 = ClickX + mh.WWxx2
+                                        mh.wxx2 = ClickX + mh.WWxx1
+                                        mh.wyy1 = ClickY + mh.WWyy2
+                                        mh.wyy2 = ClickY + mh.WWyy1
                                     Case 3
-                                        mh.wxx1 = imq + mh.WWxx1
-                                        mh.wxx2 = imq + mh.WWxx1
-                                        mh.wyy1 = imr + mh.WWyy1
-                                        mh.wyy2 = imr + mh.WWyy2
+                                        mh.wxx1 = ClickX + mh.WWxx1
+                                        mh.wxx2 = ClickX + mh.WWxx1
+                                        mh.wyy1 = ClickY + mh.WWyy1
+                                        mh.wyy2 = ClickY + mh.WWyy2
                                 End Select
 
                             ElseIf mh.SutiNyurokuData(16) = 2 Then
 
                                 Select Case i
                                     Case 1
-                                        mh.wxx1 = imq + mh.WWxx1
-                                        mh.wxx2 = imq + mh.WWxx2
-                                        mh.wyy1 = imr + mh.WWyy1
-                                        mh.wyy2 = imr + mh.WWyy1
+                                        mh.wxx1 = ClickX + mh.WWxx1
+                                        mh.wxx2 = ClickX + mh.WWxx2
+                                        mh.wyy1 = ClickY + mh.WWyy1
+                                        mh.wyy2 = ClickY + mh.WWyy1
                                     Case 2
-                                        mh.wxx1 = imq + mh.WWxx2
-                                        mh.wxx2 = imq + mh.WWxx1
-                                        mh.wyy1 = imr + mh.WWyy1
-                                        mh.wyy2 = imr + mh.WWyy2
+                                        mh.wxx1 = ClickX + mh.WWxx2
+                                        mh.wxx2 = ClickX + mh.WWxx1
+                                        mh.wyy1 = ClickY + mh.WWyy1
+                                        mh.wyy2 = ClickY + mh.WWyy2
                                     Case 3
-                                        mh.wxx1 = imq + mh.WWxx1
-                                        mh.wxx2 = imq + mh.WWxx1
-                                        mh.wyy1 = imr + mh.WWyy2
-                                        mh.wyy2 = imr + mh.WWyy1
+                                        mh.wxx1 = ClickX + mh.WWxx1
+                                        mh.wxx2 = ClickX + mh.WWxx1
+                                        mh.wyy1 = ClickY + mh.WWyy2
+                                        mh.wyy2 = ClickY + mh.WWyy1
                                 End Select
 
                             ElseIf mh.SutiNyurokuData(16) = 3 Then
 
                                 Select Case i
                                     Case 1
-                                        mh.wxx1 = imq + mh.WWxx1
-                                        mh.wxx2 = imq + mh.WWxx2
-                                        mh.wyy1 = imr + mh.WWyy2
-                                        mh.wyy2 = imr + mh.WWyy2
+                                        mh.wxx1 = ClickX + mh.WWxx1
+                                        mh.wxx2 = ClickX + mh.WWxx2
+                                        mh.wyy1 = ClickY + mh.WWyy2
+                                        mh.wyy2 = ClickY + mh.WWyy2
                                     Case 2
-                                        mh.wxx1 = imq + mh.WWxx2
-                                        mh.wxx2 = imq + mh.WWxx2
-                                        mh.wyy1 = imr + mh.WWyy2
-                                        mh.wyy2 = imr + mh.WWyy1
+                                        mh.wxx1 = ClickX + mh.WWxx2
+                                        mh.wxx2 = ClickX + mh.WWxx2
+                                        mh.wyy1 = ClickY + mh.WWyy2
+                                        mh.wyy2 = ClickY + mh.WWyy1
                                     Case 3
-                                        mh.wxx1 = imq + mh.WWxx2
-                                        mh.wxx2 = imq + mh.WWxx1
-                                        mh.wyy1 = imr + mh.WWyy1
-                                        mh.wyy2 = imr + mh.WWyy2
+                                        mh.wxx1 = ClickX + mh.WWxx2
+                                        mh.wxx2 = ClickX + mh.WWxx1
+                                        mh.wyy1 = ClickY + mh.WWyy1
+                                        mh.wyy2 = ClickY + mh.WWyy2
                                 End Select
 
                             ElseIf mh.SutiNyurokuData(16) = 4 Then
 
                                 Select Case i
                                     Case 1
-                                        mh.wxx1 = imq + mh.WWxx1
-                                        mh.wxx2 = imq + mh.WWxx2
-                                        mh.wyy1 = imr + mh.WWyy1
-                                        mh.wyy2 = imr + mh.WWyy1
+                                        mh.wxx1 = ClickX + mh.WWxx1
+                                        mh.wxx2 = ClickX + mh.WWxx2
+                                        mh.wyy1 = ClickY + mh.WWyy1
+                                        mh.wyy2 = ClickY + mh.WWyy1
                                     Case 2
-                                        mh.wxx1 = imq + mh.WWxx2
-                                        mh.wxx2 = imq + mh.WWxx2
-                                        mh.wyy1 = imr + mh.WWyy1
-                                        mh.wyy2 = imr + mh.WWyy2
+                                        mh.wxx1 = ClickX + mh.WWxx2
+                                        mh.wxx2 = ClickX + mh.WWxx2
+                                        mh.wyy1 = ClickY + mh.WWyy1
+                                        mh.wyy2 = ClickY + mh.WWyy2
                                     Case 3
-                                        mh.wxx1 = imq + mh.WWxx2
-                                        mh.wxx2 = imq + mh.WWxx1
-                                        mh.wyy1 = imr + mh.WWyy2
-                                        mh.wyy2 = imr + mh.WWyy1
+                                        mh.wxx1 = ClickX + mh.WWxx2
+                                        mh.wxx2 = ClickX + mh.WWxx1
+                                        mh.wyy1 = ClickY + mh.WWyy2
+                                        mh.wyy2 = ClickY + mh.WWyy1
                                 End Select
 
                             End If
@@ -486,7 +486,7 @@ SUMI:
                         mh.HozonCHK = True
 
                         If mh.JuhukuUMUChk = True And Not mfg1 Then
-                            tdj()
+                            CheckYukaJuhuku()
                         End If
 
 
@@ -512,7 +512,7 @@ JUHUKU3:
 
                             mh.YukaJuhukuUMU = False
 
-                            tll()
+                            CompactDrawingTables()
 
                         End If
                     Else
@@ -525,25 +525,25 @@ JUHUKU3:
                             ' and the WWyy2 side, each stored as its own row.
                             Select Case i
                                 Case 1
-                                    mh.wxx1 = imq + mh.WWxx1
-                                    mh.wxx2 = imq + mh.WWxx1
-                                    mh.wyy1 = imr + mh.WWyy1
-                                    mh.wyy2 = imr + mh.WWyy2
+                                    mh.wxx1 = ClickX + mh.WWxx1
+                                    mh.wxx2 = ClickX + mh.WWxx1
+                                    mh.wyy1 = ClickY + mh.WWyy1
+                                    mh.wyy2 = ClickY + mh.WWyy2
                                 Case 2
-                                    mh.wxx1 = imq + mh.WWxx2
-                                    mh.wxx2 = imq + mh.WWxx2
-                                    mh.wyy1 = imr + mh.WWyy1
-                                    mh.wyy2 = imr + mh.WWyy2
+                                    mh.wxx1 = ClickX + mh.WWxx2
+                                    mh.wxx2 = ClickX + mh.WWxx2
+                                    mh.wyy1 = ClickY + mh.WWyy1
+                                    mh.wyy2 = ClickY + mh.WWyy2
                                 Case 3
-                                    mh.wxx1 = imq + mh.WWxx1
-                                    mh.wxx2 = imq + mh.WWxx2
-                                    mh.wyy1 = imr + mh.WWyy1
-                                    mh.wyy2 = imr + mh.WWyy1
+                                    mh.wxx1 = ClickX + mh.WWxx1
+                                    mh.wxx2 = ClickX + mh.WWxx2
+                                    mh.wyy1 = ClickY + mh.WWyy1
+                                    mh.wyy2 = ClickY + mh.WWyy1
                                 Case 4
-                                    mh.wxx1 = imq + mh.WWxx1
-                                    mh.wxx2 = imq + mh.WWxx2
-                                    mh.wyy1 = imr + mh.WWyy2
-                                    mh.wyy2 = imr + mh.WWyy2
+                                    mh.wxx1 = ClickX + mh.WWxx1
+                                    mh.wxx2 = ClickX + mh.WWxx2
+                                    mh.wyy1 = ClickY + mh.WWyy2
+                                    mh.wyy2 = ClickY + mh.WWyy2
                             End Select
 
                             mh.YukaJuhukuUMU = False
@@ -606,7 +606,7 @@ JUHUKU3:
 
 
                         If mh.JuhukuUMUChk = True And Not mfg1 Then
-                            tdj()
+                            CheckYukaJuhuku()
                         End If
 
                         If mh.YukaJuhukuUMU = True Then
@@ -631,7 +631,7 @@ SUMI2:
 
                             mh.YukaJuhukuUMU = False
 
-                            tll()
+                            CompactDrawingTables()
 
                         End If
 
@@ -644,8 +644,8 @@ SUMI2:
                 ' shape.
                 GamenSaihyoji()
                 mh.HozonCHK = True
-                toy()
-                tgj()
+                CalcYukaMensekiPerStorey()
+                RecalcSinseiMenseki()
 
                 ' The label shows the total for the current level Kaisu only.
                 If mh.WorkSentakuSyile = 0 Then
@@ -669,10 +669,10 @@ SUMI2:
 
             ElseIf mh.WorkSentakuSyile = 1 Then
 
-                imi = imq + mh.WWxx1
-                imm = imr + mh.WWyy1
-                imk = imq + mh.WWxx2
-                imo = imr + mh.WWyy2
+                DragStartX = ClickX + mh.WWxx1
+                DragStartY = ClickY + mh.WWyy1
+                DragEndX = ClickX + mh.WWxx2
+                DragEndY = ClickY + mh.WWyy2
 
 
                 ' Unlike the area modes, a full table here only shows the message. The steps after
@@ -688,20 +688,20 @@ SUMI2:
                     mh.CadData(mh.LineCount, 0) = 4
 
                     ' Columns 1 to 4 are not written in this block. The length check below reads
-                    ' them after tgn, so tgn must stay before it.
-                    Call tgn()
+                    ' them after SetDrawnSegmentCoords, so SetDrawnSegmentCoords must stay before it.
+                    Call SetDrawnSegmentCoords()
 
                     ' Column 12 holds the line direction from the endpoints cut to one decimal. It
                     ' is 1 when both y agree and 2 when both x agree. Otherwise it is 3 when the x
                     ' span is at least the y span, so a 45-degree line gives 3, and 4 when it is
-                    ' not. Example: imm 100.04 and imo 100.09 both cut to 100.0, so the line
+                    ' not. Example: DragStartY 100.04 and DragEndY 100.09 both cut to 100.0, so the line
                     ' counts as 1. This cut has no 0.1 slack, unlike the stored coordinates.
-                    If Int(imm * 10) / 10 = Int(imo * 10) / 10 Then
+                    If Int(DragStartY * 10) / 10 = Int(DragEndY * 10) / 10 Then
                         mh.CadData(mh.LineCount, 12) = 1
-                    ElseIf Int(imi * 10) / 10 = Int(imk * 10) / 10 Then
+                    ElseIf Int(DragStartX * 10) / 10 = Int(DragEndX * 10) / 10 Then
                         mh.CadData(mh.LineCount, 12) = 2
                     Else
-                        If Math.Abs(imi - imk) >= Math.Abs(imm - imo) Then
+                        If Math.Abs(DragStartX - DragEndX) >= Math.Abs(DragStartY - DragEndY) Then
                             mh.CadData(mh.LineCount, 12) = 3
                         Else
                             mh.CadData(mh.LineCount, 12) = 4
@@ -765,7 +765,7 @@ SUMI2:
 
 
                 If 筋かい方向表示ToolStripMenuItem.Checked = True Then
-                    tdc()
+                    DrawSujikaiMark()
                 End If
 
 
@@ -788,7 +788,7 @@ SUMI2:
 
                 End If
 
-                tdx()
+                CheckKabeOverlap()
 
                 mh.HozonCHK = True
 
@@ -796,10 +796,10 @@ SUMI2:
 
             ElseIf mh.WorkSentakuSyile = 9 Then
 
-                imi = imq + mh.WWxx1
-                imm = imr + mh.WWyy1
-                imk = imq + mh.WWxx2
-                imo = imr + mh.WWyy2
+                DragStartX = ClickX + mh.WWxx1
+                DragStartY = ClickY + mh.WWyy1
+                DragEndX = ClickX + mh.WWxx2
+                DragEndY = ClickY + mh.WWyy2
 
                 mh.Jun2TairyokuChk = False
                 '同一あるか調べる
@@ -808,22 +808,22 @@ SUMI2:
                     ' A wall counts as already present when a type 4 row on the same level has
                     ' both endpoints within SakuzuGosa of the new ones. Both directions are
                     ' checked, so a line drawn backwards also matches. Example: with SakuzuGosa 5
-                    ' and imi 100, column 1 values from 95 to 105 inclusive match.
+                    ' and DragStartX 100, column 1 values from 95 to 105 inclusive match.
                     For i = 1 To mh.LineCount
                         If mh.CadData(i, 0) = 4 And mh.Kaisu = mh.CadData(i, 8) _
-                            And imi - mh.SakuzuGosa <= mh.CadData(i, 1) And imi + mh.SakuzuGosa >= mh.CadData(i, 1) _
-                            And imm - mh.SakuzuGosa <= mh.CadData(i, 2) And imm + mh.SakuzuGosa >= mh.CadData(i, 2) _
-                            And imk - mh.SakuzuGosa <= mh.CadData(i, 3) And imk + mh.SakuzuGosa >= mh.CadData(i, 3) _
-                            And imo - mh.SakuzuGosa <= mh.CadData(i, 4) And imo + mh.SakuzuGosa >= mh.CadData(i, 4) Then
+                            And DragStartX - mh.SakuzuGosa <= mh.CadData(i, 1) And DragStartX + mh.SakuzuGosa >= mh.CadData(i, 1) _
+                            And DragStartY - mh.SakuzuGosa <= mh.CadData(i, 2) And DragStartY + mh.SakuzuGosa >= mh.CadData(i, 2) _
+                            And DragEndX - mh.SakuzuGosa <= mh.CadData(i, 3) And DragEndX + mh.SakuzuGosa >= mh.CadData(i, 3) _
+                            And DragEndY - mh.SakuzuGosa <= mh.CadData(i, 4) And DragEndY + mh.SakuzuGosa >= mh.CadData(i, 4) Then
                             mh.Jun2TairyokuChk = True
                             Exit For
                         End If
 
                         If mh.CadData(i, 0) = 4 And mh.Kaisu = mh.CadData(i, 8) _
-                            And imi - mh.SakuzuGosa <= mh.CadData(i, 3) And imi + mh.SakuzuGosa >= mh.CadData(i, 3) _
-                            And imm - mh.SakuzuGosa <= mh.CadData(i, 4) And imm + mh.SakuzuGosa >= mh.CadData(i, 4) _
-                            And imk - mh.SakuzuGosa <= mh.CadData(i, 1) And imk + mh.SakuzuGosa >= mh.CadData(i, 1) _
-                            And imo - mh.SakuzuGosa <= mh.CadData(i, 2) And imo + mh.SakuzuGosa >= mh.CadData(i, 2) Then
+                            And DragStartX - mh.SakuzuGosa <= mh.CadData(i, 3) And DragStartX + mh.SakuzuGosa >= mh.CadData(i, 3) _
+                            And DragStartY - mh.SakuzuGosa <= mh.CadData(i, 4) And DragStartY + mh.SakuzuGosa >= mh.CadData(i, 4) _
+                            And DragEndX - mh.SakuzuGosa <= mh.CadData(i, 1) And DragEndX + mh.SakuzuGosa >= mh.CadData(i, 1) _
+                            And DragEndY - mh.SakuzuGosa <= mh.CadData(i, 2) And DragEndY + mh.SakuzuGosa >= mh.CadData(i, 2) Then
                             mh.Jun2TairyokuChk = True
                             Exit For
                         End If
@@ -852,14 +852,14 @@ SUMI2:
                     ' column 9 and MenZai in column 10.
                     mh.CadData(mh.LineCount, 0) = 41
 
-                    Call tgn()
+                    Call SetDrawnSegmentCoords()
 
-                    If Int(imm * 10) / 10 = Int(imo * 10) / 10 Then
+                    If Int(DragStartY * 10) / 10 = Int(DragEndY * 10) / 10 Then
                         mh.CadData(mh.LineCount, 12) = 1
-                    ElseIf Int(imi * 10) / 10 = Int(imk * 10) / 10 Then
+                    ElseIf Int(DragStartX * 10) / 10 = Int(DragEndX * 10) / 10 Then
                         mh.CadData(mh.LineCount, 12) = 2
                     Else
-                        If Math.Abs(imi - imk) >= Math.Abs(imm - imo) Then
+                        If Math.Abs(DragStartX - DragEndX) >= Math.Abs(DragStartY - DragEndY) Then
                             mh.CadData(mh.LineCount, 12) = 3
                         Else
                             mh.CadData(mh.LineCount, 12) = 4
@@ -876,10 +876,10 @@ SUMI2:
 
                 End If
 
-                tif()
+                CalcJuntaiKabeBairitu()
 
 
-                tpa()
+                CalcJuntaiKabeRyo()
 
 
                 mh.HozonCHK = True
@@ -897,59 +897,59 @@ SUMI2:
     End Sub
 
     ''' <summary>
-    ''' Writes the drawn segment (imi, imm)-(imk, imo) into columns 1 to 4 of row LineCount, cut to
-    ''' tenths as tgo does for BunkatuData: level and upright lines and the longer axis put the
+    ''' Writes the drawn segment (DragStartX, DragStartY)-(DragEndX, DragEndY) into columns 1 to 4 of row LineCount, cut to
+    ''' tenths as StoreBunkatuLine does for BunkatuData: level and upright lines and the longer axis put the
     ''' smaller coordinate first.
     ''' </summary>
-    Private Sub tgn()
-        If Int(imm * 10) / 10 = Int(imo * 10) / 10 Then
-            If imi < imk Then
-                mh.CadData(mh.LineCount, 1) = Int(imi * 10 + 0.1) / 10
-                mh.CadData(mh.LineCount, 2) = Int(imm * 10 + 0.1) / 10
-                mh.CadData(mh.LineCount, 3) = Int(imk * 10 + 0.1) / 10
-                mh.CadData(mh.LineCount, 4) = Int(imm * 10 + 0.1) / 10
+    Private Sub SetDrawnSegmentCoords()
+        If Int(DragStartY * 10) / 10 = Int(DragEndY * 10) / 10 Then
+            If DragStartX < DragEndX Then
+                mh.CadData(mh.LineCount, 1) = Int(DragStartX * 10 + 0.1) / 10
+                mh.CadData(mh.LineCount, 2) = Int(DragStartY * 10 + 0.1) / 10
+                mh.CadData(mh.LineCount, 3) = Int(DragEndX * 10 + 0.1) / 10
+                mh.CadData(mh.LineCount, 4) = Int(DragStartY * 10 + 0.1) / 10
             Else
-                mh.CadData(mh.LineCount, 1) = Int(imk * 10 + 0.1) / 10
-                mh.CadData(mh.LineCount, 2) = Int(imm * 10 + 0.1) / 10
-                mh.CadData(mh.LineCount, 3) = Int(imi * 10 + 0.1) / 10
-                mh.CadData(mh.LineCount, 4) = Int(imm * 10 + 0.1) / 10
+                mh.CadData(mh.LineCount, 1) = Int(DragEndX * 10 + 0.1) / 10
+                mh.CadData(mh.LineCount, 2) = Int(DragStartY * 10 + 0.1) / 10
+                mh.CadData(mh.LineCount, 3) = Int(DragStartX * 10 + 0.1) / 10
+                mh.CadData(mh.LineCount, 4) = Int(DragStartY * 10 + 0.1) / 10
             End If
-        ElseIf Int(imi * 10) / 10 = Int(imk * 10) / 10 Then
-            If imm < imo Then
-                mh.CadData(mh.LineCount, 1) = Int(imi * 10 + 0.1) / 10
-                mh.CadData(mh.LineCount, 2) = Int(imm * 10 + 0.1) / 10
-                mh.CadData(mh.LineCount, 3) = Int(imi * 10 + 0.1) / 10
-                mh.CadData(mh.LineCount, 4) = Int(imo * 10 + 0.1) / 10
+        ElseIf Int(DragStartX * 10) / 10 = Int(DragEndX * 10) / 10 Then
+            If DragStartY < DragEndY Then
+                mh.CadData(mh.LineCount, 1) = Int(DragStartX * 10 + 0.1) / 10
+                mh.CadData(mh.LineCount, 2) = Int(DragStartY * 10 + 0.1) / 10
+                mh.CadData(mh.LineCount, 3) = Int(DragStartX * 10 + 0.1) / 10
+                mh.CadData(mh.LineCount, 4) = Int(DragEndY * 10 + 0.1) / 10
             Else
-                mh.CadData(mh.LineCount, 1) = Int(imi * 10 + 0.1) / 10
-                mh.CadData(mh.LineCount, 2) = Int(imo * 10 + 0.1) / 10
-                mh.CadData(mh.LineCount, 3) = Int(imi * 10 + 0.1) / 10
-                mh.CadData(mh.LineCount, 4) = Int(imm * 10 + 0.1) / 10
+                mh.CadData(mh.LineCount, 1) = Int(DragStartX * 10 + 0.1) / 10
+                mh.CadData(mh.LineCount, 2) = Int(DragEndY * 10 + 0.1) / 10
+                mh.CadData(mh.LineCount, 3) = Int(DragStartX * 10 + 0.1) / 10
+                mh.CadData(mh.LineCount, 4) = Int(DragStartY * 10 + 0.1) / 10
             End If
         Else
-            If Math.Abs(imi - imk) >= Math.Abs(imm - imo) Then
-                If imi < imk Then
-                    mh.CadData(mh.LineCount, 1) = Int(imi * 10 + 0.1) / 10
-                    mh.CadData(mh.LineCount, 2) = Int(imm * 10 + 0.1) / 10
-                    mh.CadData(mh.LineCount, 3) = Int(imk * 10 + 0.1) / 10
-                    mh.CadData(mh.LineCount, 4) = Int(imo * 10 + 0.1) / 10
+            If Math.Abs(DragStartX - DragEndX) >= Math.Abs(DragStartY - DragEndY) Then
+                If DragStartX < DragEndX Then
+                    mh.CadData(mh.LineCount, 1) = Int(DragStartX * 10 + 0.1) / 10
+                    mh.CadData(mh.LineCount, 2) = Int(DragStartY * 10 + 0.1) / 10
+                    mh.CadData(mh.LineCount, 3) = Int(DragEndX * 10 + 0.1) / 10
+                    mh.CadData(mh.LineCount, 4) = Int(DragEndY * 10 + 0.1) / 10
                 Else
-                    mh.CadData(mh.LineCount, 1) = Int(imk * 10 + 0.1) / 10
-                    mh.CadData(mh.LineCount, 2) = Int(imo * 10 + 0.1) / 10
-                    mh.CadData(mh.LineCount, 3) = Int(imi * 10 + 0.1) / 10
-                    mh.CadData(mh.LineCount, 4) = Int(imm * 10 + 0.1) / 10
+                    mh.CadData(mh.LineCount, 1) = Int(DragEndX * 10 + 0.1) / 10
+                    mh.CadData(mh.LineCount, 2) = Int(DragEndY * 10 + 0.1) / 10
+                    mh.CadData(mh.LineCount, 3) = Int(DragStartX * 10 + 0.1) / 10
+                    mh.CadData(mh.LineCount, 4) = Int(DragStartY * 10 + 0.1) / 10
                 End If
             Else
-                If imm < imo Then
-                    mh.CadData(mh.LineCount, 1) = Int(imi * 10 + 0.1) / 10
-                    mh.CadData(mh.LineCount, 2) = Int(imm * 10 + 0.1) / 10
-                    mh.CadData(mh.LineCount, 3) = Int(imk * 10 + 0.1) / 10
-                    mh.CadData(mh.LineCount, 4) = Int(imo * 10 + 0.1) / 10
+                If DragStartY < DragEndY Then
+                    mh.CadData(mh.LineCount, 1) = Int(DragStartX * 10 + 0.1) / 10
+                    mh.CadData(mh.LineCount, 2) = Int(DragStartY * 10 + 0.1) / 10
+                    mh.CadData(mh.LineCount, 3) = Int(DragEndX * 10 + 0.1) / 10
+                    mh.CadData(mh.LineCount, 4) = Int(DragEndY * 10 + 0.1) / 10
                 Else
-                    mh.CadData(mh.LineCount, 1) = Int(imk * 10 + 0.1) / 10
-                    mh.CadData(mh.LineCount, 2) = Int(imo * 10 + 0.1) / 10
-                    mh.CadData(mh.LineCount, 3) = Int(imi * 10 + 0.1) / 10
-                    mh.CadData(mh.LineCount, 4) = Int(imm * 10 + 0.1) / 10
+                    mh.CadData(mh.LineCount, 1) = Int(DragEndX * 10 + 0.1) / 10
+                    mh.CadData(mh.LineCount, 2) = Int(DragEndY * 10 + 0.1) / 10
+                    mh.CadData(mh.LineCount, 3) = Int(DragStartX * 10 + 0.1) / 10
+                    mh.CadData(mh.LineCount, 4) = Int(DragStartY * 10 + 0.1) / 10
                 End If
             End If
         End If

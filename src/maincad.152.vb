@@ -11,7 +11,7 @@ Partial Public Class maincad
     ''' as the slope formulas below show. Only the first conflicting segment is acted on; the
     ''' routine then exits.
     ''' </summary>
-    Private Sub tdx()
+    Private Sub CheckKabeOverlap()
         Dim I As Integer
         Dim nx, ny
         Dim wc As Integer

@@ -7,7 +7,7 @@ Partial Public Class maincad
     ''' line it collides with stays. The first earlier row that matches decides the outcome, and
     ''' later rows are not examined.
     ''' </summary>
-    Private Sub tdy()
+    Private Sub CheckJunKabeOverlap()
         Dim k As Integer
         ' Tolerance in drawing units for every coordinate comparison below. With 1, any value from
         ' 99 to 101 counts as equal to 100.

@@ -2,7 +2,7 @@ Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
     '  04/01/09 add
-    Private Sub tdz()
+    Private Sub RemoveDuplicateKabe()
         Dim Lc As Integer
         Dim Nr As Integer
         Dim Nc

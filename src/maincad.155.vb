@@ -2,7 +2,7 @@ Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
     '図形のオーバーラップを整理する
-    Private Sub tea()
+    Private Sub RemoveDuplicateJunKabe()
         Dim j1, j2 As Integer
         Dim kc, kd
         Dim tyosei As Integer

@@ -5,7 +5,7 @@ Partial Public Class maincad
     ''' Numbers the grid lines in each direction by their order in ListBox2 and writes the number to
     ''' SinData(q1, 9). Lines of any other kind keep their old number.
     ''' </summary>
-    Private Sub teb()
+    Private Sub RenumberSinLines()
 
         Dim q1, q2 As Integer
 
@@ -98,7 +98,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Nothing here re-enables these controls. The caller has to undo every line of this.
     ''' </summary>
-    Private Sub tec()
+    Private Sub DisableMainMenusAndBoard()
 
         'file menu
         Me.ファイルToolStripMenuItem.Enabled = False
@@ -209,10 +209,10 @@ Partial Public Class maincad
     End Sub
 
     ''' <summary>
-    ''' inz must be assigned before this runs. Each ScaleTransform(1, -1) is paired with a second
+    ''' RitumenGraphics must be assigned before this runs. Each ScaleTransform(1, -1) is paired with a second
     ''' one, which cancels the flip; an unpaired call leaves later drawing upside down.
     ''' </summary>
-    Private Sub tee()
+    Private Sub DrawJikugumiSetugoLabels()
 
         Dim f1 As Font
         Dim i As Integer
@@ -244,8 +244,8 @@ Partial Public Class maincad
             Else
                 kamoji = mh.KenkokuSetugo1(i, 13)
                 ' Flips y so the text reads upright. Y positions below are in the flipped space.
-                inz.ScaleTransform(1, -1)
-                sizeF = inz.MeasureString(kamoji, f1, 5000, StrFm)
+                RitumenGraphics.ScaleTransform(1, -1)
+                sizeF = RitumenGraphics.MeasureString(kamoji, f1, 5000, StrFm)
                 kply = (-550) - Math.Round(sizeF.Height, 0)
                 '2016/9/19 右側に接するのは+のエンドから
                 If mh.KenkokuSetugo1(i, 18) = 0 Then
@@ -259,7 +259,7 @@ Partial Public Class maincad
 
                 End If
 
-                inz.DrawString(kamoji, f1, Brushes.Red, kplx, kply)
+                RitumenGraphics.DrawString(kamoji, f1, Brushes.Red, kplx, kply)
                 ' The second copy is drawn only for joints that ted did not flag.
                 If mh.KenkokuSetugo1(i, 19) = 0 Then
                     kply = (-2950)
@@ -270,11 +270,11 @@ Partial Public Class maincad
                         kplx = Math.Max((mh.KenkokuSetugo1(i, 16) - sizeF.Width) - 50, 0)
                     End If
 
-                    inz.DrawString(kamoji, f1, Brushes.Red, kplx, kply)
+                    RitumenGraphics.DrawString(kamoji, f1, Brushes.Red, kplx, kply)
 
 
                 End If
-                inz.ScaleTransform(1, -1)
+                RitumenGraphics.ScaleTransform(1, -1)
             End If
 
             If mh.Kaidate = 1 Then
@@ -285,8 +285,8 @@ Partial Public Class maincad
                 Else
 
                     kamoji = mh.KenkokuSetugo2(i, 13)
-                    inz.ScaleTransform(1, -1)
-                    sizeF = inz.MeasureString(kamoji, f1, 5000, StrFm)
+                    RitumenGraphics.ScaleTransform(1, -1)
+                    sizeF = RitumenGraphics.MeasureString(kamoji, f1, 5000, StrFm)
                     ' On the second floor the copy that depends on flag 19 is the upper one, and
                     ' the one at -5950 is always drawn.
                     kply = (-3350) - Math.Round(sizeF.Height, 0)
@@ -298,7 +298,7 @@ Partial Public Class maincad
                             kplx = Math.Max((mh.KenkokuSetugo2(i, 16) - sizeF.Width) - 50, 0)
                         End If
 
-                        inz.DrawString(kamoji, f1, Brushes.Red, kplx, kply)
+                        RitumenGraphics.DrawString(kamoji, f1, Brushes.Red, kplx, kply)
                     End If
 
 
@@ -311,10 +311,10 @@ Partial Public Class maincad
 
                     End If
 
-                    inz.DrawString(kamoji, f1, Brushes.Red, kplx, kply)
+                    RitumenGraphics.DrawString(kamoji, f1, Brushes.Red, kplx, kply)
 
 
-                    inz.ScaleTransform(1, -1)
+                    RitumenGraphics.ScaleTransform(1, -1)
                 End If
 
 

@@ -9,10 +9,10 @@ Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Toggles the selection of every axis whose label box contains the click point (imq, imr). The
+    ''' Toggles the selection of every axis whose label box contains the click point (ClickX, ClickY). The
     ''' loop does not stop at the first hit, so overlapping labels all toggle.
     ''' </summary>
-    Private Sub tef()
+    Private Sub ToggleSinLabelSelection()
         Dim marks(4) As Integer
         Dim lblFont As Font
         Dim bottomY, topY, idx As Integer
@@ -36,15 +36,15 @@ Partial Public Class maincad
                 ' lblText briefly holds the visible width in drawing units. leftX and rightX are
                 ' derived from it before it is overwritten with the label text.
                 lblText = Int(main_bord.Width / mh.scaleFactor)
-                iof = Int(main_bord.Height / mh.scaleFactor)
+                BoardPlanHeight = Int(main_bord.Height / mh.scaleFactor)
 
                 ' These are the view edges in drawing units, shifted by the origin fractions. For
                 ' example, 800 px at scaleFactor 0.1 is 8000 units, so with GentenX 0 leftX is
                 ' -4000.
                 leftX = Int(-lblText / 2 - lblText * mh.GentenX)
                 rightX = Int(+lblText / 2 - lblText * mh.GentenX)
-                topY = Int(iof / 2 + iof * mh.GentenY)
-                bottomY = Int(-iof / 2 + iof * mh.GentenY)
+                topY = Int(BoardPlanHeight / 2 + BoardPlanHeight * mh.GentenY)
+                bottomY = Int(-BoardPlanHeight / 2 + BoardPlanHeight * mh.GentenY)
                 ' When scaleFactor is at or below the threshold for the current ScaleHyoji, the
                 ' left and bottom edges move inward by 45 px (450 units at scaleFactor 0.1). Above
                 ' the threshold they stay as computed.
@@ -107,8 +107,8 @@ Partial Public Class maincad
                     lblY = -bottomY - Math.Round(lblSize.Height, 0) - 200
 
                     ioc.ScaleTransform(1, -1)
-                    If (-lblY - lblSize.Height <= imr And imr <= -lblY) Then
-                        If ((lblX <= imq) And (imq <= lblX + lblSize.Width)) Then
+                    If (-lblY - lblSize.Height <= ClickY And ClickY <= -lblY) Then
+                        If ((lblX <= ClickX) And (ClickX <= lblX + lblSize.Width)) Then
                             ' The value alternates between 2 and 9, and any other value becomes 2.
                             If mh.SinData(idx, 7) = 2 Then
                                 mh.SinData(idx, 7) = 9
@@ -155,8 +155,8 @@ Partial Public Class maincad
                     lblY = -Int(Val(mh.SinData(idx, 2))) - Math.Round(lblSize.Height / 2, 0)
 
                     ioc.ScaleTransform(1, -1)
-                    If (-lblY - lblSize.Height <= imr And imr <= -lblY) Then
-                        If ((lblX <= imq) And (imq <= lblX + lblSize.Width)) Then
+                    If (-lblY - lblSize.Height <= ClickY And ClickY <= -lblY) Then
+                        If ((lblX <= ClickX) And (ClickX <= lblX + lblSize.Width)) Then
                             If mh.SinData(idx, 7) = 2 Then
                                 mh.SinData(idx, 7) = 9
                             Else
@@ -175,7 +175,7 @@ Partial Public Class maincad
     ''' Sets iqo when the click hits an axis label. In WorkStyle 22 or 21, it is also set when the
     ''' click lies within SakuzuGosa of an existing axis line.
     ''' </summary>
-    Private Sub teg()
+    Private Sub HitTestSinLabel()
         Dim marks(4) As Integer
         Dim lblFont As Font
         Dim bottomY, topY, idx As Integer
@@ -196,12 +196,12 @@ Partial Public Class maincad
             Dim rightX As Integer
 
             lblText = Int(main_bord.Width / mh.scaleFactor)
-            iof = Int(main_bord.Height / mh.scaleFactor)
+            BoardPlanHeight = Int(main_bord.Height / mh.scaleFactor)
 
             leftX = Int(-lblText / 2 - lblText * mh.GentenX)
             rightX = Int(+lblText / 2 - lblText * mh.GentenX)
-            topY = Int(iof / 2 + iof * mh.GentenY)
-            bottomY = Int(-iof / 2 + iof * mh.GentenY)
+            topY = Int(BoardPlanHeight / 2 + BoardPlanHeight * mh.GentenY)
+            bottomY = Int(-BoardPlanHeight / 2 + BoardPlanHeight * mh.GentenY)
             If mh.ScaleHyoji = 0 And mh.scaleFactor > 0.04 Then
 
             ElseIf mh.ScaleHyoji = 1 And mh.scaleFactor > 0.045 Then
@@ -250,8 +250,8 @@ Partial Public Class maincad
                 lblY = -bottomY - Math.Round(lblSize.Height, 0) - 200
 
                 ioc.ScaleTransform(1, -1)
-                If (-lblY - lblSize.Height <= imr And imr <= -lblY) Then
-                    If ((lblX <= imq) And (imq <= lblX + lblSize.Width)) Then
+                If (-lblY - lblSize.Height <= ClickY And ClickY <= -lblY) Then
+                    If ((lblX <= ClickX) And (ClickX <= lblX + lblSize.Width)) Then
 
                         iqo = True
                     End If
@@ -291,8 +291,8 @@ Partial Public Class maincad
                 lblY = -Int(Val(mh.SinData(idx, 2))) - Math.Round(lblSize.Height / 2, 0)
 
                 ioc.ScaleTransform(1, -1)
-                If (-lblY - lblSize.Height <= imr And imr <= -lblY) Then
-                    If ((lblX <= imq) And (imq <= lblX + lblSize.Width)) Then
+                If (-lblY - lblSize.Height <= ClickY And ClickY <= -lblY) Then
+                    If ((lblX <= ClickX) And (ClickX <= lblX + lblSize.Width)) Then
 
                         iqo = True
                     End If
@@ -302,15 +302,15 @@ Partial Public Class maincad
         lblFont.Dispose()
         sf.Dispose()
 
-        ' A label hit ends the check, so tli and the proximity tests run only on a miss.
+        ' A label hit ends the check, so SnapPointByPointStyle and the proximity tests run only on a miss.
         If iqo Then Exit Sub
 
-        Call tli()
+        Call SnapPointByPointStyle()
         If mh.WorkStyle = 22 Then
             For idx = 1 To mh.SinCount
                 ' This is an inclusive band of ±SakuzuGosa around the axis x. With SakuzuGosa 100
                 ' and an axis at 3000, clicks from 2900 to 3100 match.
-                If mh.SinData(idx, 0) = 1 And mh.SinData(idx, 1) - mh.SakuzuGosa <= imq And mh.SinData(idx, 1) + mh.SakuzuGosa >= imq Then
+                If mh.SinData(idx, 0) = 1 And mh.SinData(idx, 1) - mh.SakuzuGosa <= ClickX And mh.SinData(idx, 1) + mh.SakuzuGosa >= ClickX Then
                     iqo = True
                     Exit Sub
                 End If
@@ -319,7 +319,7 @@ Partial Public Class maincad
 
             ' This is the same band test on y, against type 2 axes only.
             For idx = 1 To mh.SinCount
-                If mh.SinData(idx, 0) = 2 And mh.SinData(idx, 2) - mh.SakuzuGosa <= imr And mh.SinData(idx, 2) + mh.SakuzuGosa >= imr Then
+                If mh.SinData(idx, 0) = 2 And mh.SinData(idx, 2) - mh.SakuzuGosa <= ClickY And mh.SinData(idx, 2) + mh.SakuzuGosa >= ClickY Then
                     iqo = True
                     Exit Sub
                 End If

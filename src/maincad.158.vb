@@ -29,12 +29,12 @@ Partial Public Class maincad
             ' jk briefly holds the visible width in drawing units before it is replaced by the
             ' label text.
             jk = Int(main_bord.Width / ma.mh.scaleFactor)
-            iof = Int(main_bord.Height / ma.mh.scaleFactor)
+            BoardPlanHeight = Int(main_bord.Height / ma.mh.scaleFactor)
             Dim jl, jm As Integer
             jl = Int(-CDbl(jk) / 2 - CDbl(jk) * ma.mh.GentenX)
             jm = Int(CDbl(jk) / 2 - CDbl(jk) * ma.mh.GentenX)
-            jd = Int(iof / 2 + iof * ma.mh.GentenY)
-            jc = Int(-iof / 2 + iof * ma.mh.GentenY)
+            jd = Int(BoardPlanHeight / 2 + BoardPlanHeight * ma.mh.GentenY)
+            jc = Int(-BoardPlanHeight / 2 + BoardPlanHeight * ma.mh.GentenY)
 
             If ma.mh.ScaleHyoji = 0 And ma.mh.scaleFactor > 0.04 Then
             ElseIf ma.mh.ScaleHyoji = 1 And ma.mh.scaleFactor > 0.045 Then
@@ -83,7 +83,7 @@ Partial Public Class maincad
                 ioc.ScaleTransform(1, -1)
                 ' The loop does not stop after a hit, so overlapping labels all toggle on one
                 ' click.
-                If imr >= -jh - jj.Height And imr <= -jh And imq >= jg And imq <= jg + jj.Width Then
+                If ClickY >= -jh - jj.Height And ClickY <= -jh And ClickX >= jg And ClickX <= jg + jj.Width Then
                     ' Column 8 holds the floor state: 0 is off, a floor number is that floor only,
                     ' and 5 is reached when floor 1 and floor 2 are combined. Clicking on the
                     ' current floor removes that floor from the state. Clearing a floor also
@@ -140,7 +140,7 @@ Partial Public Class maincad
                 jg = jl + 100
                 jh = -Int(Val(ma.mh.SinData(je, 2))) - Math.Round(jj.Height / 2, 0)
                 ioc.ScaleTransform(1, -1)
-                If imr >= -jh - jj.Height And imr <= -jh And imq >= jg And imq <= jg + jj.Width Then
+                If ClickY >= -jh - jj.Height And ClickY <= -jh And ClickX >= jg And ClickX <= jg + jj.Width Then
                     If ma.mh.SinData(je, 8) = ma.mh.Kaisu Then
                         ma.mh.SinData(je, 8) = 0
                         ma.mh.SinData(je, 10) = 0

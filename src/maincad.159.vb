@@ -38,14 +38,14 @@ Partial Public Class maincad
                 ' jp briefly holds the visible width in drawing units and is reused for the label
                 ' text below.
                 jp = Int(main_bord.Width / mh.scaleFactor)
-                iof = Int(main_bord.Height / mh.scaleFactor)
+                BoardPlanHeight = Int(main_bord.Height / mh.scaleFactor)
                 ' These are the visible bounds in drawing units. For example, a board 800 px wide
                 ' at scaleFactor 0.1 shows 8000 units, so with GentenX 0 the edges are -4000 and
                 ' 4000.
                 jq = Int(-jp / 2# - jp * mh.GentenX)
                 jr = Int(jp / 2# - jp * mh.GentenX)
-                jh = Int(iof / 2# + iof * mh.GentenY)
-                jg = Int(-iof / 2# + iof * mh.GentenY)
+                jh = Int(BoardPlanHeight / 2# + BoardPlanHeight * mh.GentenY)
+                jg = Int(-BoardPlanHeight / 2# + BoardPlanHeight * mh.GentenY)
                 ' The left and bottom edges move 45 screen pixels inward unless scaleFactor is
                 ' above the threshold for the current ScaleHyoji (0.04 up to 0.06 for levels 0 to
                 ' 4). At scaleFactor 0.03 the shift is 1500 units. A ScaleHyoji outside 0 to 4
@@ -101,10 +101,10 @@ Partial Public Class maincad
                     jl = Int(Val(mh.SinData(ji, 1))) - Math.Round(jo.Width / 2, 0)
                     jm = -jg - Math.Round(jo.Height, 0) - 200
                     ioc.ScaleTransform(1, -1)
-                    ' imq and imr are compared with drawing-unit bounds, so they must be in the
+                    ' ClickX and ClickY are compared with drawing-unit bounds, so they must be in the
                     ' same units with y growing upward. The box runs from jg + 200 up by the label
                     ' height.
-                    If imr >= -jm - jo.Height And imr <= -jm And imq >= jl And imq <= jl + (jo.Width) Then
+                    If ClickY >= -jm - jo.Height And ClickY <= -jm And ClickX >= jl And ClickX <= jl + (jo.Width) Then
                         If mh.NanameSinCount > 0 Then
                             mh.GaisyuSinChk = False
                             ' -500000 marks that no X line has been seen yet. A line lying exactly
@@ -215,7 +215,7 @@ Partial Public Class maincad
                     ' For Y lines the hit box starts 100 units right of the left edge jq and is
                     ' centred on the position in column 2. For example, a line at 3000 with a
                     ' 400-high label is hit between 2800 and 3200.
-                    If imr >= -jm - jo.Height And imr <= -jm And imq >= jl And imq <= jl + (jo.Width) Then
+                    If ClickY >= -jm - jo.Height And ClickY <= -jm And ClickX >= jl And ClickX <= jl + (jo.Width) Then
                         If mh.NanameSinCount > 0 Then
                             mh.GaisyuSinChk = False
                             jc = -500000
@@ -307,7 +307,7 @@ Partial Public Class maincad
     End Sub
 
     '筋かいパネル表示
-    Private Sub tek()
+    Private Sub LayoutSujikaiLegendPanel()
         ' In the legend layout the floor labels and all line shapes are hidden, and the captions
         ' are shown as colour swatches 57 wide.
         Label筋かい階１.Visible = False
@@ -355,7 +355,7 @@ Partial Public Class maincad
     End Sub
 
     '筋かい表示無しの時軸組図上に表示する筋かい数表示形式設定
-    Private Sub tel()
+    Private Sub LayoutSujikaiCountPanel()
         Label筋かい階１.Visible = False
         Label筋かい階２.Visible = False
         Label筋かい階３.Visible = False
@@ -433,7 +433,7 @@ Partial Public Class maincad
     End Sub
 
     '筋かい表示無し1階2階共表示時軸組図上に表示する筋かい数表示形式設定
-    Private Sub tem()
+    Private Sub LayoutSujikaiFloorCountPanel()
         GroupBox54.Visible = False
         Label筋かい階１.Visible = True
         Label筋かい階２.Visible = True

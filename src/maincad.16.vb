@@ -1,15 +1,15 @@
 Partial Public Class maincad
     Inherits Form
 
-    Dim inu As Point
-    Dim inv As Integer
-    Dim inw As Integer
-    Dim inx As Integer
-    Dim ipu As Boolean
+    Dim DragStartPoint As Point
+    Dim DragStartSubBordHeight As Integer
+    Dim DragStartMainBordTop As Integer
+    Dim DragStartMainBordHeight As Integer
+    Dim SplitterMoved As Boolean
 
     ''' <summary>
     ''' Starts the splitter drag in the gap between sub_bord and ShigutiMainBord, where
-    ''' SplitMouseMove shows the split cursor. inu is the grab point and inv, inw and inx the sizes
+    ''' SplitMouseMove shows the split cursor. DragStartPoint is the grab point and DragStartSubBordHeight, DragStartMainBordTop and DragStartMainBordHeight the sizes
     ''' the drag is measured from.
     ''' </summary>
     Private Sub maincad_SplitMouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
@@ -17,11 +17,11 @@ Partial Public Class maincad
         If mh.JikuHyoji = 0 Or mh.JikuHyoji = 4 Or ritumen_bord.Visible Then Exit Sub
 
         If e.Button = Windows.Forms.MouseButtons.Left And e.X > sub_bord.Left And e.X < sub_bord.Left + sub_bord.Width And e.Y > sub_bord.Top + sub_bord.Height And e.Y < ShigutiMainBord.Top Then
-            ins = True
-            inu = e.Location
-            inv = sub_bord.Height
-            inw = ShigutiMainBord.Top
-            inx = ShigutiMainBord.Height
+            DragInProgress = True
+            DragStartPoint = e.Location
+            DragStartSubBordHeight = sub_bord.Height
+            DragStartMainBordTop = ShigutiMainBord.Top
+            DragStartMainBordHeight = ShigutiMainBord.Height
             Cursor.Current = Cursors.HSplit
         End If
 
@@ -32,7 +32,7 @@ Partial Public Class maincad
         If mh.JikuHyoji = 0 Or mh.JikuHyoji = 4 Or ritumen_bord.Visible Then Exit Sub
 
 
-        If ins = False Then
+        If DragInProgress = False Then
             ' The split cursor shows only in the gap between sub_bord's bottom and
             ' ShigutiMainBord's top, within sub_bord's width.
             If e.X > sub_bord.Left And e.X < sub_bord.Left + sub_bord.Width And e.Y > sub_bord.Top + sub_bord.Height And e.Y < ShigutiMainBord.Top Then
@@ -41,7 +41,7 @@ Partial Public Class maincad
                 Cursor.Current = Cursors.Default
             End If
 
-        ElseIf ins = True Then
+        ElseIf DragInProgress = True Then
 
             ' Moves without the left button held do not resize.
             If (MouseButtons And Windows.Forms.MouseButtons.Left) <> Windows.Forms.MouseButtons.Left Then Exit Sub
@@ -49,9 +49,9 @@ Partial Public Class maincad
             ' Sizes are offset from drag-start values, so the lower panel's bottom stays put:
             ' dragging 20 px down adds 20 to sub_bord's height and the lower top, and takes 20 off
             ' the lower height.
-            sub_bord.Height = inv + e.Y - inu.Y
-            ShigutiMainBord.Top = inw + e.Y - inu.Y
-            ShigutiMainBord.Height = inx - e.Y + inu.Y
+            sub_bord.Height = DragStartSubBordHeight + e.Y - DragStartPoint.Y
+            ShigutiMainBord.Top = DragStartMainBordTop + e.Y - DragStartPoint.Y
+            ShigutiMainBord.Height = DragStartMainBordHeight - e.Y + DragStartPoint.Y
 
         End If
 
@@ -66,16 +66,16 @@ Partial Public Class maincad
 
         If e.Button = Windows.Forms.MouseButtons.Left Then
 
-            ins = False
+            DragInProgress = False
             Cursor.Current = Cursors.Default
 
         End If
 
         If mh.JikuHyoji = 0 Or mh.JikuHyoji = 4 Then Exit Sub
 
-        tcr()
+        DrawJikugumiView()
 
-        ipu = True
+        SplitterMoved = True
 
     End Sub
 

@@ -9,7 +9,7 @@ Partial Public Class maincad
 	    ''' slots 0 and 1, and rows with column 8 = 1 fill slots 2 and 3. Rows with any other column
 	    ''' 8 value are skipped.
 	    ''' </summary>
-	    Private Sub ten()
+	    Private Sub UpdateSujikaiCounts()
 
 
         ' The loop only adds, so without this reset a second call would build on the previous

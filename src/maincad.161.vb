@@ -8,7 +8,7 @@ Partial Public Class maincad
 #Region "ボタンクリック?"
 
     '再表示.Click時にテキスト枠再表示
-    Private Sub teo()
+    Private Sub DrawTokusyuKabeTable()
 
         Picture特殊壁.Refresh()
 
@@ -31,8 +31,8 @@ Partial Public Class maincad
         If oldImage IsNot Nothing Then oldImage.Dispose()
 
         ' Drawing goes into the bitmap, not onto the control, so the table survives repaints.
-        iny = Graphics.FromImage(Picture特殊壁.Image)
-        iny.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAliasGridFit
+        CanvasGraphics = Graphics.FromImage(Picture特殊壁.Image)
+        CanvasGraphics.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAliasGridFit
 
         ' Always draws 20 blocks, so mh.KabeYoso must hold rows 0 to 19, read up to column 14.
         For abc = 0 To 19
@@ -40,14 +40,14 @@ Partial Public Class maincad
             ' from 2180 to 2288, so a shorter picture box clips the lower blocks.
             wy = 14 + abc * 114
             wy2 = wy
-            iny.DrawLine(Pens.Black, 7, wy, 720, wy)
+            CanvasGraphics.DrawLine(Pens.Black, 7, wy, 720, wy)
             wy = wy + 10
             tGm = ml.opz     '　検討部分
-            wsizef = iny.MeasureString(tGm, Fmx, 1000, sfm)
+            wsizef = CanvasGraphics.MeasureString(tGm, Fmx, 1000, sfm)
             ' Subtracting half the measured width centers the text on x=57; the same fy formula
             ' centers each row on wy.
             fx = 57 - Int((wsizef.Width) / 2) : fy = wy - Int((wsizef.Height) / 2)
-            iny.DrawString(tGm, Fmx, Brushes.Black, CSng(fx), CSng(fy))
+            CanvasGraphics.DrawString(tGm, Fmx, Brushes.Black, CSng(fx), CSng(fy))
 
             ' Only the element name uses 10.5 pt; the font goes back to 9 pt for the rest of the
             ' block.
@@ -74,13 +74,13 @@ Partial Public Class maincad
             If abc = 18 Then tGm = ml.lpt
             If abc = 19 Then tGm = ml.lpu
 
-            wsizef = iny.MeasureString(tGm, Fmx, 1000, sfm)
+            wsizef = CanvasGraphics.MeasureString(tGm, Fmx, 1000, sfm)
             fx = 120 : fy = wy - Int((wsizef.Height) / 2)
             ' The element name turns red whenever its shortfall in column 6 is above 0.
             If CDbl(Val(mh.KabeYoso(abc, 6))) > 0 Then
-                iny.DrawString(tGm, Fmx, Brushes.Red, CSng(fx), CSng(fy))
+                CanvasGraphics.DrawString(tGm, Fmx, Brushes.Red, CSng(fx), CSng(fy))
             Else
-                iny.DrawString(tGm, Fmx, Brushes.Black, CSng(fx), CSng(fy))
+                CanvasGraphics.DrawString(tGm, Fmx, Brushes.Black, CSng(fx), CSng(fy))
             End If
             Fmx.Dispose()
             Fmx = New Font(ml.Ό, 9, FontStyle.Regular)
@@ -90,138 +90,138 @@ Partial Public Class maincad
             ' branch.
             If CDbl(Val(mh.KabeYoso(abc, 6))) > 5 And CDbl(Val(mh.KabeYoso(abc, 14))) = 1 Then
                 tGm = ml.oqa
-                wsizef = iny.MeasureString(tGm, Fmx, 1000, sfm)
+                wsizef = CanvasGraphics.MeasureString(tGm, Fmx, 1000, sfm)
                 ' Subtracting the full width right-aligns text at x=490. The amounts below align
                 ' at 554 and the perforated values at 650.
                 fx = 490 - Int((wsizef.Width)) : fy = wy - Int((wsizef.Height) / 2)
-                iny.DrawString(tGm, Fmx, Brushes.Red, CSng(fx), CSng(fy))
+                CanvasGraphics.DrawString(tGm, Fmx, Brushes.Red, CSng(fx), CSng(fy))
             End If
 
 
             tGm = ml.kmz     '　くい間
-            wsizef = iny.MeasureString(tGm, Fmx, 1000, sfm)
+            wsizef = CanvasGraphics.MeasureString(tGm, Fmx, 1000, sfm)
             fx = 544 - Int((wsizef.Width) / 2) : fy = wy - Int((wsizef.Height) / 2)
-            iny.DrawString(tGm, Fmx, Brushes.Black, CSng(fx), CSng(fy))
+            CanvasGraphics.DrawString(tGm, Fmx, Brushes.Black, CSng(fx), CSng(fy))
 
 
             ' Column 9 equal to 1 marks a perforated board; columns 10 to 12 hold its values for
             ' the B, L and R sides.
             If CDbl(Val(mh.KabeYoso(abc, 9))) = 1 Then  ''　有孔ボードの時のみ表示
                 tGm = ml.oqb
-                wsizef = iny.MeasureString(tGm, Fmx, 1000, sfm)
+                wsizef = CanvasGraphics.MeasureString(tGm, Fmx, 1000, sfm)
                 fx = 670 - Int((wsizef.Width)) : fy = wy - Int((wsizef.Height) / 2)
-                iny.DrawString(tGm, Fmx, Brushes.Black, CSng(fx), CSng(fy))
+                CanvasGraphics.DrawString(tGm, Fmx, Brushes.Black, CSng(fx), CSng(fy))
             End If
 
             wy = wy + 10
-            iny.DrawLine(Pens.Black, 7, wy, 720, wy)
+            CanvasGraphics.DrawLine(Pens.Black, 7, wy, 720, wy)
             wy = wy + 10
             tGm = ml.oqc     '　【Ｂ用】
-            wsizef = iny.MeasureString(tGm, Fmx, 1000, sfm)
+            wsizef = CanvasGraphics.MeasureString(tGm, Fmx, 1000, sfm)
             fx = 57 - Int((wsizef.Width) / 2) : fy = wy - Int((wsizef.Height) / 2)
-            iny.DrawString(tGm, Fmx, Brushes.Black, CSng(fx), CSng(fy))
+            CanvasGraphics.DrawString(tGm, Fmx, Brushes.Black, CSng(fx), CSng(fy))
 
             tGm = CStr(mh.KabeYoso(abc, 0))      '　部材名B
-            wsizef = iny.MeasureString(tGm, Fmx, 1000, sfm)
+            wsizef = CanvasGraphics.MeasureString(tGm, Fmx, 1000, sfm)
             fx = 120 : fy = wy - Int((wsizef.Height) / 2)
-            iny.DrawString(tGm, Fmx, Brushes.Blue, CSng(fx), CSng(fy))
+            CanvasGraphics.DrawString(tGm, Fmx, Brushes.Blue, CSng(fx), CSng(fy))
 
             If mh.KabeYoso(abc, 3) > 0 Then
                 tGm = Format(mh.KabeYoso(abc, 3), ml.kfa)
-                wsizef = iny.MeasureString(tGm, Fmx, 1000, sfm)
+                wsizef = CanvasGraphics.MeasureString(tGm, Fmx, 1000, sfm)
                 fx = 554 - Int((wsizef.Width)) : fy = wy - Int((wsizef.Height) / 2)
-                iny.DrawString(tGm, Fmx, Brushes.Blue, CSng(fx), CSng(fy))
+                CanvasGraphics.DrawString(tGm, Fmx, Brushes.Blue, CSng(fx), CSng(fy))
             End If
 
             If CDbl(Val(mh.KabeYoso(abc, 9))) = 1 And CDbl(Val(mh.KabeYoso(abc, 10))) > 0 Then
                 tGm = ml.lpv & Format(CDbl(Val(mh.KabeYoso(abc, 10))), ml.kfa) & ml.lpw
-                wsizef = iny.MeasureString(tGm, Fmx, 1000, sfm)
+                wsizef = CanvasGraphics.MeasureString(tGm, Fmx, 1000, sfm)
                 fx = 650 - Int((wsizef.Width)) : fy = wy - Int((wsizef.Height) / 2)
-                iny.DrawString(tGm, Fmx, Brushes.Blue, CSng(fx), CSng(fy))
+                CanvasGraphics.DrawString(tGm, Fmx, Brushes.Blue, CSng(fx), CSng(fy))
             End If
 
             wy = wy + 10
-            iny.DrawLine(Pens.Black, 7, wy, 720, wy)
+            CanvasGraphics.DrawLine(Pens.Black, 7, wy, 720, wy)
             wy = wy + 10
             tGm = ml.oqd     '　【Ｌ用】
-            wsizef = iny.MeasureString(tGm, Fmx, 1000, sfm)
+            wsizef = CanvasGraphics.MeasureString(tGm, Fmx, 1000, sfm)
             fx = 57 - Int((wsizef.Width) / 2) : fy = wy - Int((wsizef.Height) / 2)
-            iny.DrawString(tGm, Fmx, Brushes.Black, CSng(fx), CSng(fy))
+            CanvasGraphics.DrawString(tGm, Fmx, Brushes.Black, CSng(fx), CSng(fy))
 
             tGm = CStr(mh.KabeYoso(abc, 1))      '　部材名L
-            wsizef = iny.MeasureString(tGm, Fmx, 1000, sfm)
+            wsizef = CanvasGraphics.MeasureString(tGm, Fmx, 1000, sfm)
             fx = 120 : fy = wy - Int((wsizef.Height) / 2)
-            iny.DrawString(tGm, Fmx, Brushes.Blue, CSng(fx), CSng(fy))
+            CanvasGraphics.DrawString(tGm, Fmx, Brushes.Blue, CSng(fx), CSng(fy))
 
             If mh.KabeYoso(abc, 4) > 0 Then
                 tGm = Format(mh.KabeYoso(abc, 4), ml.kfa)
-                wsizef = iny.MeasureString(tGm, Fmx, 1000, sfm)
+                wsizef = CanvasGraphics.MeasureString(tGm, Fmx, 1000, sfm)
                 fx = 554 - Int((wsizef.Width)) : fy = wy - Int((wsizef.Height) / 2)
-                iny.DrawString(tGm, Fmx, Brushes.Blue, CSng(fx), CSng(fy))
+                CanvasGraphics.DrawString(tGm, Fmx, Brushes.Blue, CSng(fx), CSng(fy))
             End If
 
             If CDbl(Val(mh.KabeYoso(abc, 9))) = 1 And CDbl(Val(mh.KabeYoso(abc, 11))) > 0 Then
                 tGm = ml.lpv & Format(CDbl(Val(mh.KabeYoso(abc, 11))), ml.kfa) & ml.lpw
-                wsizef = iny.MeasureString(tGm, Fmx, 1000, sfm)
+                wsizef = CanvasGraphics.MeasureString(tGm, Fmx, 1000, sfm)
                 fx = 650 - Int((wsizef.Width)) : fy = wy - Int((wsizef.Height) / 2)
-                iny.DrawString(tGm, Fmx, Brushes.Blue, CSng(fx), CSng(fy))
+                CanvasGraphics.DrawString(tGm, Fmx, Brushes.Blue, CSng(fx), CSng(fy))
             End If
 
             wy = wy + 10
-            iny.DrawLine(Pens.Black, 7, wy, 720, wy)
+            CanvasGraphics.DrawLine(Pens.Black, 7, wy, 720, wy)
             wy = wy + 10
             tGm = ml.oqe     '　【Ｒ用】
-            wsizef = iny.MeasureString(tGm, Fmx, 1000, sfm)
+            wsizef = CanvasGraphics.MeasureString(tGm, Fmx, 1000, sfm)
             fx = 57 - Int((wsizef.Width) / 2) : fy = wy - Int((wsizef.Height) / 2)
-            iny.DrawString(tGm, Fmx, Brushes.Black, CSng(fx), CSng(fy))
+            CanvasGraphics.DrawString(tGm, Fmx, Brushes.Black, CSng(fx), CSng(fy))
 
 
             tGm = CStr(mh.KabeYoso(abc, 2))      '　部材名R
-            wsizef = iny.MeasureString(tGm, Fmx, 1000, sfm)
+            wsizef = CanvasGraphics.MeasureString(tGm, Fmx, 1000, sfm)
             fx = 120 : fy = wy - Int((wsizef.Height) / 2)
-            iny.DrawString(tGm, Fmx, Brushes.Blue, CSng(fx), CSng(fy))
+            CanvasGraphics.DrawString(tGm, Fmx, Brushes.Blue, CSng(fx), CSng(fy))
 
             If mh.KabeYoso(abc, 5) > 0 Then
                 tGm = Format(mh.KabeYoso(abc, 5), ml.kfa)
-                wsizef = iny.MeasureString(tGm, Fmx, 1000, sfm)
+                wsizef = CanvasGraphics.MeasureString(tGm, Fmx, 1000, sfm)
                 fx = 554 - Int((wsizef.Width)) : fy = wy - Int((wsizef.Height) / 2)
-                iny.DrawString(tGm, Fmx, Brushes.Blue, CSng(fx), CSng(fy))
+                CanvasGraphics.DrawString(tGm, Fmx, Brushes.Blue, CSng(fx), CSng(fy))
             End If
 
             If CDbl(Val(mh.KabeYoso(abc, 9))) = 1 And CDbl(Val(mh.KabeYoso(abc, 12))) > 0 Then
                 tGm = ml.lpv & Format(CDbl(Val(mh.KabeYoso(abc, 12))), ml.kfa) & ml.lpw
-                wsizef = iny.MeasureString(tGm, Fmx, 1000, sfm)
+                wsizef = CanvasGraphics.MeasureString(tGm, Fmx, 1000, sfm)
                 fx = 650 - Int((wsizef.Width)) : fy = wy - Int((wsizef.Height) / 2)
-                iny.DrawString(tGm, Fmx, Brushes.Blue, CSng(fx), CSng(fy))
+                CanvasGraphics.DrawString(tGm, Fmx, Brushes.Blue, CSng(fx), CSng(fy))
             End If
 
             wy = wy + 10
-            iny.DrawLine(Pens.Black, 7, wy, 720, wy)
+            CanvasGraphics.DrawLine(Pens.Black, 7, wy, 720, wy)
 
             ' Separates the label column, from the block top down to the line under the R row
             ' only.
-            iny.DrawLine(Pens.Black, 107, wy2, 107, wy)
+            CanvasGraphics.DrawLine(Pens.Black, 107, wy2, 107, wy)
             wy = wy + 14
             tGm = ml.oqf     '　欠損量
-            wsizef = iny.MeasureString(tGm, Fmx, 1000, sfm)
+            wsizef = CanvasGraphics.MeasureString(tGm, Fmx, 1000, sfm)
             fx = 467 - Int((wsizef.Width) / 2) : fy = wy - Int((wsizef.Height) / 2)
-            iny.DrawString(tGm, Fmx, Brushes.Black, CSng(fx), CSng(fy))
+            CanvasGraphics.DrawString(tGm, Fmx, Brushes.Black, CSng(fx), CSng(fy))
 
             ' Val turns a blank or non-numeric cell into 0, so such a shortfall draws nothing
             ' here.
             If Val(mh.KabeYoso(abc, 6)) > 0 Then
                 If Val(mh.KabeYoso(abc, 6)) > 7 And Val(mh.KabeYoso(abc, 14)) = 1 Then
                     tGm = Format(Val(mh.KabeYoso(abc, 6)), ml.kfa)
-                    wsizef = iny.MeasureString(tGm, Fmx, 1000, sfm)
+                    wsizef = CanvasGraphics.MeasureString(tGm, Fmx, 1000, sfm)
                     fx = 554 - Int((wsizef.Width)) : fy = wy - Int((wsizef.Height) / 2)
-                    iny.DrawString(tGm, Fmx, Brushes.Red, CSng(fx), CSng(fy))
+                    CanvasGraphics.DrawString(tGm, Fmx, Brushes.Red, CSng(fx), CSng(fy))
                     ' Redraws at the same fx, which was measured on the bare number, so the number
                     ' stays right-aligned at x=554 over the first drawing and the suffix runs past
                     ' it to the right. This happens only for a perforated board whose shortfall is
                     ' below column 13.
                     If Val(mh.KabeYoso(abc, 9)) = 1 And Val(mh.KabeYoso(abc, 6)) < Val(mh.KabeYoso(abc, 13)) Then
                         tGm = Format(Val(mh.KabeYoso(abc, 6)), ml.kfa)
-                        wsizef = iny.MeasureString(tGm, Fmx, 1000, sfm)
+                        wsizef = CanvasGraphics.MeasureString(tGm, Fmx, 1000, sfm)
                         fx = 554 - Int((wsizef.Width)) : fy = wy - Int((wsizef.Height) / 2)
                         ' The suffix depends on which of the H and J checks are on (both, H only,
                         ' J only, or neither), and each case puts its own text before the column
@@ -235,11 +235,11 @@ Partial Public Class maincad
                         Else
                             tGm = tGm & ml.oqj & Format(Val(mh.KabeYoso(abc, 13)), ml.kfa) & ml.lpw
                         End If
-                        iny.DrawString(tGm, Fmx, Brushes.Red, CSng(fx), CSng(fy))
+                        CanvasGraphics.DrawString(tGm, Fmx, Brushes.Red, CSng(fx), CSng(fy))
                     End If
                 ElseIf mh.TokusyuKabeNkeisanChk = True And Val(mh.KabeYoso(abc, 8)) > 7 And Val(mh.KabeYoso(abc, 9)) = 0 Then
                     tGm = Format(Val(mh.KabeYoso(abc, 6)), ml.kfa)
-                    wsizef = iny.MeasureString(tGm, Fmx, 1000, sfm)
+                    wsizef = CanvasGraphics.MeasureString(tGm, Fmx, 1000, sfm)
                     fx = 554 - Int((wsizef.Width)) : fy = wy - Int((wsizef.Height) / 2)
                     If mh.TokusyuKabeHkeisanChk = True And mh.TokusyuKabeJkeisanChk = True Then
                         tGm = tGm & ml.oqg & Format(Val(mh.KabeYoso(abc, 8)), ml.kfa) & ml.lpw
@@ -250,10 +250,10 @@ Partial Public Class maincad
                     Else
                         tGm = tGm & ml.oqj & Format(Val(mh.KabeYoso(abc, 8)), ml.kfa) & ml.lpw
                     End If
-                    iny.DrawString(tGm, Fmx, Brushes.Red, CSng(fx), CSng(fy))
+                    CanvasGraphics.DrawString(tGm, Fmx, Brushes.Red, CSng(fx), CSng(fy))
                 ElseIf Val(mh.KabeYoso(abc, 9)) = 1 And Val(mh.KabeYoso(abc, 6)) < Val(mh.KabeYoso(abc, 13)) Then
                     tGm = Format(Val(mh.KabeYoso(abc, 6)), ml.kfa)
-                    wsizef = iny.MeasureString(tGm, Fmx, 1000, sfm)
+                    wsizef = CanvasGraphics.MeasureString(tGm, Fmx, 1000, sfm)
                     fx = 554 - Int((wsizef.Width)) : fy = wy - Int((wsizef.Height) / 2)
                     If mh.TokusyuKabeHkeisanChk = True And mh.TokusyuKabeJkeisanChk = True Then
                         tGm = tGm & ml.oqg & Format(Val(mh.KabeYoso(abc, 13)), ml.kfa) & ml.lpw
@@ -264,32 +264,32 @@ Partial Public Class maincad
                     Else
                         tGm = tGm & ml.oqj & Format(Val(mh.KabeYoso(abc, 13)), ml.kfa) & ml.lpw
                     End If
-                    iny.DrawString(tGm, Fmx, Brushes.Red, CSng(fx), CSng(fy))
+                    CanvasGraphics.DrawString(tGm, Fmx, Brushes.Red, CSng(fx), CSng(fy))
                 Else
                     tGm = Format(Val(mh.KabeYoso(abc, 6)), ml.kfa)
-                    wsizef = iny.MeasureString(tGm, Fmx, 1000, sfm)
+                    wsizef = CanvasGraphics.MeasureString(tGm, Fmx, 1000, sfm)
                     fx = 554 - Int((wsizef.Width)) : fy = wy - Int((wsizef.Height) / 2)
-                    iny.DrawString(tGm, Fmx, Brushes.Blue, CSng(fx), CSng(fy))
+                    CanvasGraphics.DrawString(tGm, Fmx, Brushes.Blue, CSng(fx), CSng(fy))
                 End If
             End If
 
 
             wy = wy + 14
-            iny.DrawLine(Pens.Black, 7, wy, 720, wy)
+            CanvasGraphics.DrawLine(Pens.Black, 7, wy, 720, wy)
 
-            iny.DrawLine(Pens.Black, 7, wy2, 7, wy)
+            CanvasGraphics.DrawLine(Pens.Black, 7, wy2, 7, wy)
             ' Here wy is the block bottom (top + 108), so wy - 27 starts at top + 81, one pixel
             ' below the line under the R row, and this divider spans only the shortfall row.
-            iny.DrawLine(Pens.Black, 440, wy - 27, 440, wy)
-            iny.DrawLine(Pens.Black, 494, wy2, 494, wy)
-            iny.DrawLine(Pens.Black, 720, wy2, 720, wy)
+            CanvasGraphics.DrawLine(Pens.Black, 440, wy - 27, 440, wy)
+            CanvasGraphics.DrawLine(Pens.Black, 494, wy2, 494, wy)
+            CanvasGraphics.DrawLine(Pens.Black, 720, wy2, 720, wy)
 
 
         Next abc
 
         ' The Graphics, the font and the format are released; the bitmap stays as the image of
         ' Picture特殊壁.
-        iny.Dispose()
+        CanvasGraphics.Dispose()
         Fmx.Dispose()
         sfm.Dispose()
     End Sub

@@ -7,7 +7,7 @@ Partial Public Class maincad
     ''' Commits the pending copied lines: rows 1 to ina of imz are appended after the current
     ''' LineCount, and the buffer is cleared.
     ''' </summary>
-    Private Sub tep()
+    Private Sub CommitCopiedLines()
         Dim i, j As Integer
         For i = 1 To ina
             For j = 0 To 15
@@ -46,13 +46,13 @@ Partial Public Class maincad
     End Sub
 
     Private Sub 選択解除ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 選択解除ToolStripMenuItem.Click
-        teq()
+        ClearCopiedLines()
     End Sub
 
     ''' <summary>
     ''' Clears the pending copied lines in imz without writing them to CadData.
     ''' </summary>
-    Private Sub teq()
+    Private Sub ClearCopiedLines()
         Dim i, j As Integer
         For i = 1 To ina
             For j = 0 To 15
@@ -90,8 +90,8 @@ Partial Public Class maincad
             ' With no floor area at index 1, the flag is still cleared but the recalculation is
             ' skipped.
             If ma.mh.SumYukaMenseki(1) = 0 Then Exit Sub
-            toy()
-            tgj()
+            CalcYukaMensekiPerStorey()
+            RecalcSinseiMenseki()
         Else
             ma.mh.TyokuYukaMensekiChk = True
             CheckＤＦ床面積.BackColor = Color.FromArgb(192, 255, 255)
@@ -130,6 +130,6 @@ Partial Public Class maincad
             Case 2
                 ma.mh.WJibanBairitu = Val(Text３種地盤.Text)
         End Select
-        tfs()
+        UpdateJisinLabelsFromHayamiHyo()
     End Sub
 End Class

@@ -39,12 +39,12 @@ Partial Public Class maincad
         oldImage = main_bord.Image
         bmp = New Bitmap(main_bord.Width, main_bord.Height)
         main_bord.Image = bmp
-        If iny IsNot Nothing Then iny.Dispose()
+        If CanvasGraphics IsNot Nothing Then CanvasGraphics.Dispose()
         If oldImage IsNot Nothing Then oldImage.Dispose()
-        iny = Graphics.FromImage(main_bord.Image)
-        ' Routines that measure labels or mark lines on the board (teg, ImgXkTyokkakuMeimokuHaba) draw through ioc.
-        ioc = iny
-        iny.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAliasGridFit
+        CanvasGraphics = Graphics.FromImage(main_bord.Image)
+        ' Routines that measure labels or mark lines on the board (HitTestSinLabel, ImgXkTyokkakuMeimokuHaba) draw through ioc.
+        ioc = CanvasGraphics
+        CanvasGraphics.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAliasGridFit
 
         ' The initial scale is set once. For example, HyojunBairitu 5 gives 5 × 0.005 + 0.023 =
         ' 0.048.
@@ -63,24 +63,24 @@ Partial Public Class maincad
             iik = mh.Kaisu
         End If
 
-        ioe = main_bord.Width
-        iof = main_bord.Height
+        BoardPlanWidth = main_bord.Width
+        BoardPlanHeight = main_bord.Height
         ' The translation is set before the scale, so a model point is scaled first and then
         ' moved. Width 800 with GentenX 0.1 puts model X = 0 at pixel 480. The negative Y scale
         ' makes model Y grow upward.
-        iny.TranslateTransform(ioe / 2 + ioe * mh.GentenX, iof / 2 + iof * mh.GentenY)
-        iny.ScaleTransform(mh.scaleFactor, -mh.scaleFactor)
+        CanvasGraphics.TranslateTransform(BoardPlanWidth / 2 + BoardPlanWidth * mh.GentenX, BoardPlanHeight / 2 + BoardPlanHeight * mh.GentenY)
+        CanvasGraphics.ScaleTransform(mh.scaleFactor, -mh.scaleFactor)
 
         ' Screen size is turned into model units. For example, 800 px at scale 0.048 gives 16666.
-        ioe = Int(ioe / mh.scaleFactor)
-        iof = Int(iof / mh.scaleFactor)
+        BoardPlanWidth = Int(BoardPlanWidth / mh.scaleFactor)
+        BoardPlanHeight = Int(BoardPlanHeight / mh.scaleFactor)
 
         ' These are the visible model extents. Y adds GentenY where X subtracts GentenX because
-        ' the Y axis is flipped. With GentenX = 0 and ioe = 16666, the X range is -8333 to 8333.
-        Dim XM_1 As Integer = Int(-ioe / 2 - ioe * mh.GentenX)
-        Dim XP_1 As Integer = Int(ioe / 2 - ioe * mh.GentenX)
-        YP = Int(iof / 2 + iof * mh.GentenY)
-        YM = Int(-iof / 2 + iof * mh.GentenY)
+        ' the Y axis is flipped. With GentenX = 0 and BoardPlanWidth = 16666, the X range is -8333 to 8333.
+        Dim XM_1 As Integer = Int(-BoardPlanWidth / 2 - BoardPlanWidth * mh.GentenX)
+        Dim XP_1 As Integer = Int(BoardPlanWidth / 2 - BoardPlanWidth * mh.GentenX)
+        YP = Int(BoardPlanHeight / 2 + BoardPlanHeight * mh.GentenY)
+        YM = Int(-BoardPlanHeight / 2 + BoardPlanHeight * mh.GentenY)
 
         myPen = New Pen(ColorTranslator.FromOle(RGB(240, 240, 240)))
 
@@ -149,10 +149,10 @@ Partial Public Class maincad
                         If mh.scaleFactor < 0.025 Then GoTo 500
                     End If
                     If kW < XP_1 Then
-                        iny.DrawLine(myPen, kW, YM, kW, YP)
+                        CanvasGraphics.DrawLine(myPen, kW, YM, kW, YP)
                     End If
                     If -kW > XM_1 Then
-                        iny.DrawLine(myPen, -kW, YM, -kW, YP)
+                        CanvasGraphics.DrawLine(myPen, -kW, YM, -kW, YP)
                     End If
 500:
                     If oldPen IsNot myPen Then oldPen.Dispose()
@@ -212,10 +212,10 @@ Partial Public Class maincad
                         If mh.scaleFactor < 0.025 Then GoTo 505
                     End If
                     If kW < YP Then
-                        iny.DrawLine(myPen, XM_1, kW, XP_1, kW)
+                        CanvasGraphics.DrawLine(myPen, XM_1, kW, XP_1, kW)
                     End If
                     If -kW > YM Then
-                        iny.DrawLine(myPen, XM_1, -kW, XP_1, -kW)
+                        CanvasGraphics.DrawLine(myPen, XM_1, -kW, XP_1, -kW)
                     End If
 505:
                     If oldPen IsNot myPen Then oldPen.Dispose()
@@ -280,10 +280,10 @@ Partial Public Class maincad
                         If mh.scaleFactor < 0.025 Then GoTo 510
                     End If
                     If kW < XP_1 Then
-                        iny.DrawLine(myPen, kW, YM, kW, YP)
+                        CanvasGraphics.DrawLine(myPen, kW, YM, kW, YP)
                     End If
                     If -kW > XM_1 Then
-                        iny.DrawLine(myPen, -kW, YM, -kW, YP)
+                        CanvasGraphics.DrawLine(myPen, -kW, YM, -kW, YP)
                     End If
 510:
                     If oldPen IsNot myPen Then oldPen.Dispose()
@@ -343,10 +343,10 @@ Partial Public Class maincad
                         If mh.scaleFactor < 0.025 Then GoTo 515
                     End If
                     If kW < YP Then
-                        iny.DrawLine(myPen, XM_1, kW, XP_1, kW)
+                        CanvasGraphics.DrawLine(myPen, XM_1, kW, XP_1, kW)
                     End If
                     If -kW > YM Then
-                        iny.DrawLine(myPen, XM_1, -kW, XP_1, -kW)
+                        CanvasGraphics.DrawLine(myPen, XM_1, -kW, XP_1, -kW)
                     End If
 515:
                     If oldPen IsNot myPen Then oldPen.Dispose()
@@ -356,10 +356,10 @@ Partial Public Class maincad
         End If
 
         ' The axes are drawn after the grid so that they stay on top of it.
-        iny.DrawLine(Pens.Orange, XM_1, 0, XP_1, 0)
-        iny.DrawLine(Pens.Orange, 0, YM, 0, YP)
+        CanvasGraphics.DrawLine(Pens.Orange, XM_1, 0, XP_1, 0)
+        CanvasGraphics.DrawLine(Pens.Orange, 0, YM, 0, YP)
 
-        ' These modes skip the frame block drawn by toy to tpa.
+        ' These modes skip the frame block drawn by CalcYukaMensekiPerStorey to CalcJuntaiKabeRyo.
         If mh.WorkSentakuSyile = 2 Or mh.WorkSentakuSyile = 5 _
             Or mh.WorkSentakuSyile = 7 Or mh.WorkSentakuSyile = 8 _
             Or mh.WorkSentakuSyile = 11 Then
@@ -370,57 +370,57 @@ Partial Public Class maincad
         If iqd = False Then
             ' iqd is set back to False at the end of every redraw, so a True value skips this
             ' block for one redraw only.
-            toy()
-            tgj()
-            tpb()
-            tpa()
+            CalcYukaMensekiPerStorey()
+            RecalcSinseiMenseki()
+            CalcTairyokuKabeRyo()
+            CalcJuntaiKabeRyo()
         End If
 
 L1:
         If mh.WorkSentakuSyile = 1 Or mh.WorkSentakuSyile = 3 Then
             '壁量計算【在来】
             If バックデータ表示ToolStripMenuItem.Checked = True Then
-                toa()
-                tnz()
+                DrawDxfChosenFloor()
+                DrawDxfCurrentFloor()
             Else
                 ' The wall-column view needs a storey below, so it is used only above storey 1.
                 If mh.Kaisu > 1 And 直下壁柱ToolStripMenuItem.Checked = True Then
                     '壁柱表示
                     If iqi = True Then
-                        tnw()
+                        DrawYukaOutlinesOnMainBord()
                     End If
-                    tod()
-                    tnf()
+                    DrawRoomNamesChosenStorey()
+                    DrawJogaiKeijoOfChosenStorey()
                     '屋根側
-                    too()
+                    DrawTyokkaSupportCheck()
                 Else
                     If 一般バックデータ表示ToolStripMenuItem.Checked = True Then
-                        toa()
-                        tnz()
+                        DrawDxfChosenFloor()
+                        DrawDxfCurrentFloor()
                     Else
-                        top_()
+                        DrawChosenFloorGrey()
                         '壁柱表示
                         If iqi = True Then
-                            tnw()
+                            DrawYukaOutlinesOnMainBord()
                         End If
-                        tod()
+                        DrawRoomNamesChosenStorey()
                         If iqj = 2 And iqi = False Then
 
                         Else
-                            tnf()
+                            DrawJogaiKeijoOfChosenStorey()
                             '耐力壁下地材描画
                             tob()
                         End If
                         '補助線
-                        tmu()
+                        DrawFloorAreaEdgesDotted()
                     End If
                     If iqi = True Then
                         CadHyojiHanteiKeky2()
                         '床倍率計算【一般】
-                        toe()
+                        DrawFloorOutlinesAllStoreys()
                         ImgTypeCAD()
-                        tom()
-                        ton()
+                        DrawKabeAndSujikai()
+                        DrawDamperMarkers()
                     End If
                 End If
                 tht()
@@ -439,18 +439,18 @@ L1:
                         ' value of 900, the box spans X 3100 to 4900 and Y 2400 to 3600.
                         kabizahyou(3) = Int(mh.KyoyoHensinKyoriX(mh.Kaisu))
                         kabizahyou(4) = Int(mh.KyoyoHensinKyoriY(mh.Kaisu))
-                        iny.DrawLine(myPen, kabizahyou(1) - kabizahyou(4), kabizahyou(2) - kabizahyou(3), kabizahyou(1) + kabizahyou(4), kabizahyou(2) - kabizahyou(3))
-                        iny.DrawLine(myPen, kabizahyou(1) - kabizahyou(4), kabizahyou(2) + kabizahyou(3), kabizahyou(1) + kabizahyou(4), kabizahyou(2) + kabizahyou(3))
-                        iny.DrawLine(myPen, kabizahyou(1) - kabizahyou(4), kabizahyou(2) - kabizahyou(3), kabizahyou(1) - kabizahyou(4), kabizahyou(2) + kabizahyou(3))
-                        iny.DrawLine(myPen, kabizahyou(1) + kabizahyou(4), kabizahyou(2) - kabizahyou(3), kabizahyou(1) + kabizahyou(4), kabizahyou(2) + kabizahyou(3))
+                        CanvasGraphics.DrawLine(myPen, kabizahyou(1) - kabizahyou(4), kabizahyou(2) - kabizahyou(3), kabizahyou(1) + kabizahyou(4), kabizahyou(2) - kabizahyou(3))
+                        CanvasGraphics.DrawLine(myPen, kabizahyou(1) - kabizahyou(4), kabizahyou(2) + kabizahyou(3), kabizahyou(1) + kabizahyou(4), kabizahyou(2) + kabizahyou(3))
+                        CanvasGraphics.DrawLine(myPen, kabizahyou(1) - kabizahyou(4), kabizahyou(2) - kabizahyou(3), kabizahyou(1) - kabizahyou(4), kabizahyou(2) + kabizahyou(3))
+                        CanvasGraphics.DrawLine(myPen, kabizahyou(1) + kabizahyou(4), kabizahyou(2) - kabizahyou(3), kabizahyou(1) + kabizahyou(4), kabizahyou(2) + kabizahyou(3))
                     End If
                     kabizahyou(1) = Int(mh.JusinX(mh.Kaisu))
                     kabizahyou(2) = Int(mh.JusinY(mh.Kaisu))
                     ' Marker sizes are in model units (radius 100, cross arms 200), so markers
                     ' grow and shrink with the zoom.
-                    iny.DrawEllipse(Pens.Red, kabizahyou(1) - 100, kabizahyou(2) - 100, 200, 200)
-                    iny.DrawLine(Pens.Red, kabizahyou(1), kabizahyou(2) - 200, kabizahyou(1), kabizahyou(2) + 200)
-                    iny.DrawLine(Pens.Red, kabizahyou(1) - 200, kabizahyou(2), kabizahyou(1) + 200, kabizahyou(2))
+                    CanvasGraphics.DrawEllipse(Pens.Red, kabizahyou(1) - 100, kabizahyou(2) - 100, 200, 200)
+                    CanvasGraphics.DrawLine(Pens.Red, kabizahyou(1), kabizahyou(2) - 200, kabizahyou(1), kabizahyou(2) + 200)
+                    CanvasGraphics.DrawLine(Pens.Red, kabizahyou(1) - 200, kabizahyou(2), kabizahyou(1) + 200, kabizahyou(2))
 
                     ' For the blue marker, the X position is taken from the Y-direction sums and
                     ' the Y position from the X-direction sums. Keep this pairing. Example:
@@ -458,35 +458,35 @@ L1:
                     If mh.Seino_SumKabeRyoX(mh.Kaisu) <> 0 And mh.Seino_SumKabeRyoY(mh.Kaisu) <> 0 Then
                         kabizahyou(1) = Int(mh.SumKabeKryoriY(mh.Kaisu) / mh.Seino_SumKabeRyoY(mh.Kaisu))
                         kabizahyou(2) = Int(mh.SumKabeKryoriX(mh.Kaisu) / mh.Seino_SumKabeRyoX(mh.Kaisu))
-                        iny.DrawEllipse(Pens.Blue, kabizahyou(1) - 100, kabizahyou(2) - 100, 200, 200)
-                        iny.DrawLine(Pens.Blue, kabizahyou(1), kabizahyou(2) - 200, kabizahyou(1), kabizahyou(2) + 200)
-                        iny.DrawLine(Pens.Blue, kabizahyou(1) - 200, kabizahyou(2), kabizahyou(1) + 200, kabizahyou(2))
+                        CanvasGraphics.DrawEllipse(Pens.Blue, kabizahyou(1) - 100, kabizahyou(2) - 100, 200, 200)
+                        CanvasGraphics.DrawLine(Pens.Blue, kabizahyou(1), kabizahyou(2) - 200, kabizahyou(1), kabizahyou(2) + 200)
+                        CanvasGraphics.DrawLine(Pens.Blue, kabizahyou(1) - 200, kabizahyou(2), kabizahyou(1) + 200, kabizahyou(2))
                     End If
                 End If
             End If
         ElseIf mh.WorkSentakuSyile = 0 Then
             '平面
             If バックデータ表示ToolStripMenuItem.Checked = True Then
-                toa()
-                tnz()
+                DrawDxfChosenFloor()
+                DrawDxfCurrentFloor()
             Else
                 If 一般バックデータ表示ToolStripMenuItem.Checked = True Then
-                    toa()
-                    tnz()
+                    DrawDxfChosenFloor()
+                    DrawDxfCurrentFloor()
                 Else
-                    top_()
+                    DrawChosenFloorGrey()
                 End If
-                tmt()
-                tpk()
-                tpi()
+                DrawRectTriFloorAreas()
+                DrawKaku4Rooms()
+                FillSankakuYuka()
                 '建物建軸線
-                tly()
-                tmw()
+                DrawTakakuYukaAreas()
+                DrawJogaiKeijoPale()
                 tob()
                 '補助線
-                tmu()
+                DrawFloorAreaEdgesDotted()
                 If 床小屋裏床剛性入力時柱壁表示ToolStripMenuItem.Checked = True Then
-                    tou()
+                    DrawCurrentFloorGrey()
                 End If
             End If
             '平面表示
@@ -499,111 +499,111 @@ L1:
             If mh.SumYukaMenseki(mh.Kaisu) > 0 Then
                 kabizahyou(1) = Int(mh.JusinX(mh.Kaisu))
                 kabizahyou(2) = Int(mh.JusinY(mh.Kaisu))
-                iny.DrawEllipse(Pens.Red, kabizahyou(1) - 100, kabizahyou(2) - 100, 200, 200)
-                iny.DrawLine(Pens.Red, kabizahyou(1), kabizahyou(2) - 200, kabizahyou(1), kabizahyou(2) + 200)
-                iny.DrawLine(Pens.Red, kabizahyou(1) - 200, kabizahyou(2), kabizahyou(1) + 200, kabizahyou(2))
+                CanvasGraphics.DrawEllipse(Pens.Red, kabizahyou(1) - 100, kabizahyou(2) - 100, 200, 200)
+                CanvasGraphics.DrawLine(Pens.Red, kabizahyou(1), kabizahyou(2) - 200, kabizahyou(1), kabizahyou(2) + 200)
+                CanvasGraphics.DrawLine(Pens.Red, kabizahyou(1) - 200, kabizahyou(2), kabizahyou(1) + 200, kabizahyou(2))
             End If
 
         ElseIf mh.WorkSentakuSyile = 2 Then
             '小屋平面
-            toe()
-            tmu()
-            toq()
+            DrawFloorOutlinesAllStoreys()
+            DrawFloorAreaEdgesDotted()
+            DrawKoyaOtherLines()
         ElseIf mh.WorkSentakuSyile = 4 Then
             '基礎【布基礎】
-            tnw()
-            tmx()
-            toc()
-            tmu()
-            tou()
-            ths()
-            tos()
+            DrawYukaOutlinesOnMainBord()
+            DrawJogaiKeijoWhite()
+            DrawRoomNamesCurrentStorey()
+            DrawFloorAreaEdgesDotted()
+            DrawCurrentFloorGrey()
+            DrawToorisinAndEditedLine()
+            DrawBeamRects()
         ElseIf mh.WorkSentakuSyile = 5 Then
-            tnw()
-            tmx()
-            toc()
+            DrawYukaOutlinesOnMainBord()
+            DrawJogaiKeijoWhite()
+            DrawRoomNamesCurrentStorey()
             tob()
-            tmu()
-            tou()
+            DrawFloorAreaEdgesDotted()
+            DrawCurrentFloorGrey()
             tht()
-            tce()
+            DrawJusokuQuarterLines()
         ElseIf mh.WorkSentakuSyile = 6 Then
             '浴室ユニット
             If バックデータ表示ToolStripMenuItem.Checked = True Then
-                toa()
-                tnz()
+                DrawDxfChosenFloor()
+                DrawDxfCurrentFloor()
             Else
-                tnw()
-                tmx()
-                toc()
+                DrawYukaOutlinesOnMainBord()
+                DrawJogaiKeijoWhite()
+                DrawRoomNamesCurrentStorey()
                 tob()
-                tmu()
+                DrawFloorAreaEdgesDotted()
             End If
             tht()
             tnh()
             tpm()
             '改造時を除く
             If mh.KeisanHoho = 11 And mh.建物重量選択Chk = True Then
-                tnp()
+                DrawTaiyoPanelRoomsOnMainBord()
                 thj()
             End If
             If 床小屋裏床剛性入力時柱壁表示ToolStripMenuItem.Checked = True Then
-                tou()
+                DrawCurrentFloorGrey()
             End If
             Label壁量Ｘ.Text = Format(mh.KoyauraMenseki(mh.Kaisu), ml.kfa)
         ElseIf mh.WorkSentakuSyile = 7 Then
             'バルコニ部
-            tnw()
-            toc()
-            tou()
+            DrawYukaOutlinesOnMainBord()
+            DrawRoomNamesCurrentStorey()
+            DrawCurrentFloorGrey()
             tht()
-            tmv()
+            DrawJogaiKeijoRed()
         ElseIf mh.WorkSentakuSyile = 8 Then
             '床倍率半面
             If 床剛性範囲下地塗ToolStripMenuItem.Checked = True Then
-                tjt()
+                DrawYukaFuseZu()
             End If
-            tnw()
-            tmx()
+            DrawYukaOutlinesOnMainBord()
+            DrawJogaiKeijoWhite()
 
             If mh.WorkStyle = 33 Then
-                toe()
-                tou()
+                DrawFloorOutlinesAllStoreys()
+                DrawCurrentFloorGrey()
                 thu()
-                tng()
+                DrawNanameSinNumbers()
             Else
                 If irm = 0 Then
-                    toe()
-                    tou()
+                    DrawFloorOutlinesAllStoreys()
+                    DrawCurrentFloorGrey()
                     thu()
-                    tlu()
+                    DrawYukaKukakuLines()
                 ElseIf irm = 1 Then
-                    toe()
-                    tou()
+                    DrawFloorOutlinesAllStoreys()
+                    DrawCurrentFloorGrey()
                     thu()
-                    tlu()
-                    tku()
-                    tjs()
+                    DrawYukaKukakuLines()
+                    DrawHiutiBracesGrey()
+                    DrawYukaGoseiZones()
                 ElseIf irm = 2 Then
-                    tku()
-                    tjs()
+                    DrawHiutiBracesGrey()
+                    DrawYukaGoseiZones()
                 End If
             End If
         ElseIf mh.WorkSentakuSyile = 9 Then
             '小屋根伏図
             If バックデータ表示ToolStripMenuItem.Checked = True Then
-                toa()
-                tnz()
+                DrawDxfChosenFloor()
+                DrawDxfCurrentFloor()
             Else
-                tnw()
-                toc()
-                tmx()
+                DrawYukaOutlinesOnMainBord()
+                DrawRoomNamesCurrentStorey()
+                DrawJogaiKeijoWhite()
                 tob()
-                tmu()
+                DrawFloorAreaEdgesDotted()
             End If
-            tou()
+            DrawCurrentFloorGrey()
             tht()
-            tom()
+            DrawKabeAndSujikai()
             If (mh.SumKabeRyoX(mh.Kaisu) > 0 Or mh.SumKabeRyoY(mh.Kaisu) > 0) And _
             mh.SumYukaMenseki(mh.Kaisu) > 0 Then
                 If 許容偏心距離表示ToolStripMenuItem.Checked = True And mh.SumKabeRyoX(mh.Kaisu) > 0 And mh.SumKabeRyoY(mh.Kaisu) > 0 Then
@@ -614,23 +614,23 @@ L1:
                     ' KyoyoHensinKyori.
                     kabizahyou(3) = Int(mh.Seino_KyoyoHensinKyoriX(mh.Kaisu))
                     kabizahyou(4) = Int(mh.Seino_KyoyoHensinKyoriY(mh.Kaisu))
-                    iny.DrawLine(myPen, kabizahyou(1) - kabizahyou(4), kabizahyou(2) - kabizahyou(3), kabizahyou(1) + kabizahyou(4), kabizahyou(2) - kabizahyou(3))
-                    iny.DrawLine(myPen, kabizahyou(1) - kabizahyou(4), kabizahyou(2) + kabizahyou(3), kabizahyou(1) + kabizahyou(4), kabizahyou(2) + kabizahyou(3))
-                    iny.DrawLine(myPen, kabizahyou(1) - kabizahyou(4), kabizahyou(2) - kabizahyou(3), kabizahyou(1) - kabizahyou(4), kabizahyou(2) + kabizahyou(3))
-                    iny.DrawLine(myPen, kabizahyou(1) + kabizahyou(4), kabizahyou(2) - kabizahyou(3), kabizahyou(1) + kabizahyou(4), kabizahyou(2) + kabizahyou(3))
+                    CanvasGraphics.DrawLine(myPen, kabizahyou(1) - kabizahyou(4), kabizahyou(2) - kabizahyou(3), kabizahyou(1) + kabizahyou(4), kabizahyou(2) - kabizahyou(3))
+                    CanvasGraphics.DrawLine(myPen, kabizahyou(1) - kabizahyou(4), kabizahyou(2) + kabizahyou(3), kabizahyou(1) + kabizahyou(4), kabizahyou(2) + kabizahyou(3))
+                    CanvasGraphics.DrawLine(myPen, kabizahyou(1) - kabizahyou(4), kabizahyou(2) - kabizahyou(3), kabizahyou(1) - kabizahyou(4), kabizahyou(2) + kabizahyou(3))
+                    CanvasGraphics.DrawLine(myPen, kabizahyou(1) + kabizahyou(4), kabizahyou(2) - kabizahyou(3), kabizahyou(1) + kabizahyou(4), kabizahyou(2) + kabizahyou(3))
                 End If
                 kabizahyou(1) = Int(mh.JusinX(mh.Kaisu))
                 kabizahyou(2) = Int(mh.JusinY(mh.Kaisu))
-                iny.DrawEllipse(Pens.Red, kabizahyou(1) - 100, kabizahyou(2) - 100, 200, 200)
-                iny.DrawLine(Pens.Red, kabizahyou(1), kabizahyou(2) - 200, kabizahyou(1), kabizahyou(2) + 200)
-                iny.DrawLine(Pens.Red, kabizahyou(1) - 200, kabizahyou(2), kabizahyou(1) + 200, kabizahyou(2))
+                CanvasGraphics.DrawEllipse(Pens.Red, kabizahyou(1) - 100, kabizahyou(2) - 100, 200, 200)
+                CanvasGraphics.DrawLine(Pens.Red, kabizahyou(1), kabizahyou(2) - 200, kabizahyou(1), kabizahyou(2) + 200)
+                CanvasGraphics.DrawLine(Pens.Red, kabizahyou(1) - 200, kabizahyou(2), kabizahyou(1) + 200, kabizahyou(2))
 
                 If mh.Seino_SumKabeRyoX(mh.Kaisu) <> 0 And mh.Seino_SumKabeRyoY(mh.Kaisu) <> 0 Then
                     kabizahyou(1) = Int(mh.SumKabeKryoriY(mh.Kaisu) / mh.Seino_SumKabeRyoY(mh.Kaisu))
                     kabizahyou(2) = Int(mh.SumKabeKryoriX(mh.Kaisu) / mh.Seino_SumKabeRyoX(mh.Kaisu))
-                    iny.DrawEllipse(Pens.Blue, kabizahyou(1) - 100, kabizahyou(2) - 100, 200, 200)
-                    iny.DrawLine(Pens.Blue, kabizahyou(1), kabizahyou(2) - 200, kabizahyou(1), kabizahyou(2) + 200)
-                    iny.DrawLine(Pens.Blue, kabizahyou(1) - 200, kabizahyou(2), kabizahyou(1) + 200, kabizahyou(2))
+                    CanvasGraphics.DrawEllipse(Pens.Blue, kabizahyou(1) - 100, kabizahyou(2) - 100, 200, 200)
+                    CanvasGraphics.DrawLine(Pens.Blue, kabizahyou(1), kabizahyou(2) - 200, kabizahyou(1), kabizahyou(2) + 200)
+                    CanvasGraphics.DrawLine(Pens.Blue, kabizahyou(1) - 200, kabizahyou(2), kabizahyou(1) + 200, kabizahyou(2))
                 End If
 
 
@@ -638,61 +638,61 @@ L1:
         ElseIf mh.WorkSentakuSyile = 11 Then
 
             If 床剛性範囲下地塗ToolStripMenuItem.Checked = True Then
-                tjt()
+                DrawYukaFuseZu()
             End If
-            tnw()
-            tmx()
+            DrawYukaOutlinesOnMainBord()
+            DrawJogaiKeijoWhite()
 
             If 床小屋裏床剛性入力時柱壁表示ToolStripMenuItem.Checked = True Then
-                toe()
-                tou()
+                DrawFloorOutlinesAllStoreys()
+                DrawCurrentFloorGrey()
             Else
-                tny()
+                DrawStorey2FloorOutlines()
             End If
 
             '耐力壁下地材描画
             tob()
             '補助線
-            tmu()
+            DrawFloorAreaEdgesDotted()
 
             '屋根取付け部
             thu()
-            tkt()
-            tjs()
+            DrawHiutiBraces()
+            DrawYukaGoseiZones()
             If irl > 0 Then
-                tlv()
+                DrawYukaKukakuForRoofMode()
             End If
         ElseIf mh.WorkSentakuSyile = 12 Then
             tnx()
-            tnb()
+            DrawMensekiKukakuOnMainBord()
         ElseIf mh.WorkSentakuSyile = 13 Then
             tnx()
-            tnc()
+            DrawKabetyoLines()
             If Check布基礎概算.Checked = True Then
                 If mh.Kaisu = 1 Then
-                    tni()
+                    DrawKabetyoValues()
                 End If
             End If
         ElseIf mh.WorkSentakuSyile = 20 Then
-            tol()
-            ' The order matters here. thw is drawn once with the flag False and, for iiu 1, 7 and
+            DrawHasiraHutanAreaOnMainBord()
+            ' The order matters here. DrawKobetuHasiraHutanAreas is drawn once with the flag False and, for iiu 1, 7 and
             ' 8, again with it True. The flag is left False afterwards.
             mh.柱負担面積作図Chk = False
             If iiu = 1 Or iiu = 7 Or iiu = 8 Then
-                thw()
+                DrawKobetuHasiraHutanAreas()
             End If
             If iiu = 1 Or iiu = 2 Or iiu = 3 Or iiu = 4 Or iiu = 5 Or iiu = 8 Then
-                tne()
+                DrawKabetyoDoubleLines()
             End If
             If iiu = 1 Or iiu = 4 Or iiu = 5 Or iiu = 6 Or iiu = 7 Or iiu = 8 Then
-                tnd()
+                DrawKabetyoSingleLines()
             End If
             mh.柱負担面積作図Chk = True
             If iiu = 1 Or iiu = 7 Or iiu = 8 Then
-                thw()
+                DrawKobetuHasiraHutanAreas()
             End If
             mh.柱負担面積作図Chk = False
-            tot()
+            DrawHasiraTukaMarks()
         End If
         '座標値線表示
         If 表示座標範囲線表示ToolStripMenuItem.Checked = True Then
@@ -707,16 +707,16 @@ L1:
                     For f = 1 To 4
                         kabizahyou(f) = Int(Val(mh.KyokaiData(h, f)))
                     Next f
-                    iny.DrawLine(myPen, kabizahyou(1), kabizahyou(2), kabizahyou(3), kabizahyou(4))
+                    CanvasGraphics.DrawLine(myPen, kabizahyou(1), kabizahyou(2), kabizahyou(3), kabizahyou(4))
                 Next h
             Else
                 myPen = New Pen(Color.Red)
                 myPen.DashStyle = Drawing2D.DashStyle.Dot
                 kabizahyou(1) = Int(mh.HyojiZahyo)
-                iny.DrawLine(myPen, -kabizahyou(1), -kabizahyou(1), kabizahyou(1), -kabizahyou(1))
-                iny.DrawLine(myPen, -kabizahyou(1), kabizahyou(1), kabizahyou(1), kabizahyou(1))
-                iny.DrawLine(myPen, -kabizahyou(1), -kabizahyou(1), -kabizahyou(1), kabizahyou(1))
-                iny.DrawLine(myPen, kabizahyou(1), -kabizahyou(1), kabizahyou(1), kabizahyou(1))
+                CanvasGraphics.DrawLine(myPen, -kabizahyou(1), -kabizahyou(1), kabizahyou(1), -kabizahyou(1))
+                CanvasGraphics.DrawLine(myPen, -kabizahyou(1), kabizahyou(1), kabizahyou(1), kabizahyou(1))
+                CanvasGraphics.DrawLine(myPen, -kabizahyou(1), -kabizahyou(1), -kabizahyou(1), kabizahyou(1))
+                CanvasGraphics.DrawLine(myPen, kabizahyou(1), -kabizahyou(1), kabizahyou(1), kabizahyou(1))
             End If
         End If
 
@@ -787,10 +787,10 @@ L1:
                 Next f
                 ' kabizahyou(1) and (2) are the X min and max, and (3) and (4) are the Y min and
                 ' max.
-                iny.DrawLine(myPen, kabizahyou(1), kabizahyou(3), kabizahyou(2), kabizahyou(3))
-                iny.DrawLine(myPen, kabizahyou(1), kabizahyou(4), kabizahyou(2), kabizahyou(4))
-                iny.DrawLine(myPen, kabizahyou(1), kabizahyou(3), kabizahyou(1), kabizahyou(4))
-                iny.DrawLine(myPen, kabizahyou(2), kabizahyou(3), kabizahyou(2), kabizahyou(4))
+                CanvasGraphics.DrawLine(myPen, kabizahyou(1), kabizahyou(3), kabizahyou(2), kabizahyou(3))
+                CanvasGraphics.DrawLine(myPen, kabizahyou(1), kabizahyou(4), kabizahyou(2), kabizahyou(4))
+                CanvasGraphics.DrawLine(myPen, kabizahyou(1), kabizahyou(3), kabizahyou(1), kabizahyou(4))
+                CanvasGraphics.DrawLine(myPen, kabizahyou(2), kabizahyou(3), kabizahyou(2), kabizahyou(4))
             End If
         End If
 
@@ -810,7 +810,7 @@ L1:
                                 For f = 1 To 4
                                     kabizahyou(f) = Int(Val(mh.CadData(h, f)))
                                 Next f
-                                iny.DrawLine(myPen, kabizahyou(1), kabizahyou(2), kabizahyou(3), kabizahyou(4))
+                                CanvasGraphics.DrawLine(myPen, kabizahyou(1), kabizahyou(2), kabizahyou(3), kabizahyou(4))
                             End If
                         Else
                             ' Only active lines on the current storey are drawn. Drawing also
@@ -834,7 +834,7 @@ L1:
                                 For f = 1 To 4
                                     kabizahyou(f) = Int(Val(mh.CadData(h, f)))
                                 Next f
-                                iny.DrawLine(myPen, kabizahyou(1), kabizahyou(2), kabizahyou(3), kabizahyou(4))
+                                CanvasGraphics.DrawLine(myPen, kabizahyou(1), kabizahyou(2), kabizahyou(3), kabizahyou(4))
                             End If
                         End If
                     Next h
@@ -843,8 +843,8 @@ L1:
         End If
         ' These are drawn after the helper lines so that they sit on top.
         If mh.WorkSentakuSyile = 2 Then
-            ths()
-            tng()
+            DrawToorisinAndEditedLine()
+            DrawNanameSinNumbers()
         End If
         '最初に元に戻すのを禁止する
         If mh.HozonCHK = True Then
@@ -887,16 +887,16 @@ L1:
             ksuc = Int(25 / mh.scaleFactor)
             ' The white bands are filled after all drawing so that they cover any content lying
             ' under the rulers.
-            iny.FillRectangle(Brushes.White, XM_1, YP - ksuc, XP_1 - XM_1, ksuc)
-            iny.FillRectangle(Brushes.White, XM_1, YM, XP_1 - XM_1, keta)
-            iny.FillRectangle(Brushes.White, XM_1, YM, keta, YP - YM)
-            iny.FillRectangle(Brushes.White, XP_1 - ksuc, YM, ksuc, YP - YM)
-            iny.DrawRectangle(Pens.Orange, XM_1 + keta, YM + keta, XP_1 - XM_1 - keta - ksuc, YP - YM - keta - ksuc)
+            CanvasGraphics.FillRectangle(Brushes.White, XM_1, YP - ksuc, XP_1 - XM_1, ksuc)
+            CanvasGraphics.FillRectangle(Brushes.White, XM_1, YM, XP_1 - XM_1, keta)
+            CanvasGraphics.FillRectangle(Brushes.White, XM_1, YM, keta, YP - YM)
+            CanvasGraphics.FillRectangle(Brushes.White, XP_1 - ksuc, YM, ksuc, YP - YM)
+            CanvasGraphics.DrawRectangle(Pens.Orange, XM_1 + keta, YM + keta, XP_1 - XM_1 - keta - ksuc, YP - YM - keta - ksuc)
 
             ' This flips Y back so the text is not mirrored. From here on, a model Y value is
             ' written as its negative (e.g. sy = -kW). The flip must be undone before the method
             ' ends.
-            iny.ScaleTransform(1, -1)
+            CanvasGraphics.ScaleTransform(1, -1)
 
             '上下寸法
             chk = 250
@@ -908,23 +908,23 @@ L1:
             ' This caption is drawn only when model Y = 0 lies inside the framed area.
             If YM + keta < 0 And YP - ksuc > 0 Then
                 texts = ml.nrl
-                sizef = iny.MeasureString(texts, font, 3000, stft)
+                sizef = CanvasGraphics.MeasureString(texts, font, 3000, stft)
                 sx = XM_1 + keta - Math.Round(sizef.Width, 0)
                 sy = 0 - sizef.Height / 2
                 sy = Math.Round(sy, 0)
-                iny.DrawString(texts, font, Brushes.Red, sx, sy)
+                CanvasGraphics.DrawString(texts, font, Brushes.Red, sx, sy)
             End If
 
             '左右寸法
             If XM_1 + keta < 0 And XP_1 - ksuc > 0 Then
                 texts = ml.nrk
-                sizef = iny.MeasureString(texts, font, 3000, stft)
+                sizef = CanvasGraphics.MeasureString(texts, font, 3000, stft)
                 sx = 0 - sizef.Width / 2
                 sx = Math.Round(sx, 0)
                 ' -YM - keta is the bottom frame line in flipped coordinates. Adding 3 px places
                 ' the text just below it in the margin.
                 sy = 0 - YM - keta + Int(3 / mh.scaleFactor)
-                iny.DrawString(texts, font, Brushes.Red, sx, sy)
+                CanvasGraphics.DrawString(texts, font, Brushes.Red, sx, sy)
                 chk = 350
                 If mh.scaleFactor > 0.04 Then
                     chk = Math.Max(1, Fix(chk * 0.04 / mh.scaleFactor))
@@ -941,13 +941,13 @@ L1:
                 If iik = 4 Then
                     texts = ml.opv
                 End If
-                sizef = iny.MeasureString(texts, font, 3000, stft)
+                sizef = CanvasGraphics.MeasureString(texts, font, 3000, stft)
                 sx = 0 - sizef.Width / 2
                 sx = Math.Round(sx, 0)
                 ' -YP + ksuc is the top frame line. Subtracting 3 px and the text height puts the
                 ' caption just above it.
                 sy = 0 - YP + ksuc - Int(3 / mh.scaleFactor + sizef.Height)
-                iny.DrawString(texts, font, Brushes.Red, sx, sy)
+                CanvasGraphics.DrawString(texts, font, Brushes.Red, sx, sy)
             End If
 
             chk = 200
@@ -966,19 +966,19 @@ L1:
                 End If
                 If kW < XP_1 - ksuc And kW > XM_1 + keta Then
                     texts = kW
-                    sizef = iny.MeasureString(texts, font, 4000, stft)
+                    sizef = CanvasGraphics.MeasureString(texts, font, 4000, stft)
                     sx = kW - Math.Round(sizef.Width / 2, 0)
                     sy = 0 - YM - keta + Int(3 / mh.scaleFactor)
-                    iny.DrawString(texts, font, Brushes.Black, sx, sy)
+                    CanvasGraphics.DrawString(texts, font, Brushes.Black, sx, sy)
                 End If
 
                 If -kW > XM_1 + keta And -kW < XP_1 - ksuc Then
                     ' Negative positions get the ml.kfs prefix, and kW itself stays positive.
                     texts = ml.kfs & kW
-                    sizef = iny.MeasureString(texts, font, 4000, stft)
+                    sizef = CanvasGraphics.MeasureString(texts, font, 4000, stft)
                     sx = -kW - Math.Round(sizef.Width / 2, 0)
                     sy = 0 - YM - keta + Int(3 / mh.scaleFactor)
-                    iny.DrawString(texts, font, Brushes.Black, sx, sy)
+                    CanvasGraphics.DrawString(texts, font, Brushes.Black, sx, sy)
                 End If
 
             Next
@@ -989,26 +989,26 @@ L1:
 
                 If kW < YP - ksuc And kW > YM + keta Then
                     texts = kW
-                    sizef = iny.MeasureString(texts, font, 4000, stft)
+                    sizef = CanvasGraphics.MeasureString(texts, font, 4000, stft)
                     ' The text is right-aligned 3 px to the left of the frame's left edge.
                     sx = XM_1 + keta - Math.Round(sizef.Width, 0) - Int(3 / mh.scaleFactor)
                     sy = -kW - Math.Round(sizef.Height / 2, 0)
-                    iny.DrawString(texts, font, Brushes.Black, sx, sy)
+                    CanvasGraphics.DrawString(texts, font, Brushes.Black, sx, sy)
                 End If
 
                 If -kW > YM + keta And -kW < YP - ksuc Then
                     texts = ml.kfs & kW
-                    sizef = iny.MeasureString(texts, font, 4000, stft)
+                    sizef = CanvasGraphics.MeasureString(texts, font, 4000, stft)
                     sx = XM_1 + keta - Math.Round(sizef.Width, 0) - Int(3 / mh.scaleFactor)
                     sy = kW - Math.Round(sizef.Height / 2, 0)
-                    iny.DrawString(texts, font, Brushes.Black, sx, sy)
+                    CanvasGraphics.DrawString(texts, font, Brushes.Black, sx, sy)
                 End If
             Next h
             font.Dispose()
             stft.Dispose()
 
             ' This undoes the earlier flip so that the transform is again Y-up.
-            iny.ScaleTransform(1, -1)
+            CanvasGraphics.ScaleTransform(1, -1)
 
         End If
         ' This clears iqd so that the next redraw shows the frame block again.
@@ -1020,8 +1020,8 @@ L1:
     ''' Draws the floor outlines (CadData types 2, 5 and 500) of the current storey on the main
     ''' board through linePrint, which styles them by WorkSentakuSyile and draws on myG.
     ''' </summary>
-    Private Sub tnw()
-        myG = iny
+    Private Sub DrawYukaOutlinesOnMainBord()
+        myG = CanvasGraphics
         linePrint()
     End Sub
 
@@ -1030,8 +1030,8 @@ L1:
     ''' on the main board through shinchikuPrint, which draws on myG. thj draws the ones with
     ''' column 11 set.
     ''' </summary>
-    Private Sub tnp()
-        myG = iny
+    Private Sub DrawTaiyoPanelRoomsOnMainBord()
+        myG = CanvasGraphics
         shinchikuPrint()
     End Sub
 
@@ -1039,8 +1039,8 @@ L1:
     ''' Draws the area lines of MensekiData for the current storey on the main board through
     ''' 面積区画枠描画, which draws on 描画Graphics.
     ''' </summary>
-    Private Sub tnb()
-        描画Graphics = iny
+    Private Sub DrawMensekiKukakuOnMainBord()
+        描画Graphics = CanvasGraphics
         面積区画枠描画()
     End Sub
 
@@ -1048,17 +1048,17 @@ L1:
     ''' Draws the column-load areas on the main board through DrawHasiraHutanArea, which draws on
     ''' cadGraphics.
     ''' </summary>
-    Private Sub tol()
-        cadGraphics = iny
+    Private Sub DrawHasiraHutanAreaOnMainBord()
+        cadGraphics = CanvasGraphics
         DrawHasiraHutanArea()
     End Sub
 
     ''' <summary>
     ''' Fills and outlines each triangle floor (type 5, number 1 to Kaku3Count in column 9) of the
-    ''' current storey in the colours tly uses for the polygon floors. A triangle needs its three
+    ''' current storey in the colours DrawTakakuYukaAreas uses for the polygon floors. A triangle needs its three
     ''' rows; the start point of each row is a corner.
     ''' </summary>
-    Private Sub tpi()
+    Private Sub FillSankakuYuka()
         Dim i, j, n As Integer
         Dim pp(2) As Point
         Dim sBrush As New SolidBrush(ColorTranslator.FromOle(RGB(245, 255, 255)))
@@ -1073,8 +1073,8 @@ L1:
                 End If
             Next j
             If n = 3 Then
-                iny.FillPolygon(sBrush, pp)
-                iny.DrawPolygon(sPen, pp)
+                CanvasGraphics.FillPolygon(sBrush, pp)
+                CanvasGraphics.DrawPolygon(sPen, pp)
             End If
         Next i
     End Sub

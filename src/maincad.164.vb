@@ -8,7 +8,7 @@ Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
     '（計算手計算書形式）
-    Private Sub ter()
+    Private Sub CalcKaniMitukeMenseki()
         Dim K3MenX(3) As Object
         Dim K3MenY(3) As Object '各階の三角面積Y 等々
         Dim Ka_X As Integer

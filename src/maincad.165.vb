@@ -2,7 +2,7 @@ Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub tes()
+    Private Sub OpenZokuseiHensyuForSelection()
         ' WorkStyle 35 skips gathering selection data, so inn keeps whatever an earlier call left.
         If mh.WorkStyle <> 35 Then
             If mh.WorkSentakuSyile = 1 Then  '耐力壁
@@ -164,13 +164,13 @@ Partial Public Class maincad
 
     End Sub
     Private Sub 属性編集ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 属性編集ToolStripMenuItem.Click
-        tgq()
+        OpenZokuseiHensyu()
     End Sub
     ''' <summary>
-    ''' This opens the attribute editor with no selection checks. Unlike tes, it always disables
+    ''' This opens the attribute editor with no selection checks. Unlike OpenZokuseiHensyuForSelection, it always disables
     ''' GroupBox2 and clears the spec-load checkbox first.
     ''' </summary>
-    Private Sub tgq()
+    Private Sub OpenZokuseiHensyu()
         mh.ZokuseiHensyuChk = 0
         ファイルToolStripMenuItem.Enabled = False
         読込履歴ToolStripMenuItem.Enabled = False
@@ -195,7 +195,7 @@ Partial Public Class maincad
         zokuseihensyu.Show()
 
     End Sub
-    Private Sub tgr()
+    Private Sub SetTaiSinTokyu1()
         ' Both the working and the stored grade are set. The light cyan background marks the
         ' chosen grade.
         mh.WTaiSinTokyu = 1
@@ -228,7 +228,7 @@ Partial Public Class maincad
         Label必要壁量係数性能R層元.Visible = False
         Label必要壁量係数性能2層元.Visible = False
     End Sub
-    Private Sub tgs()
+    Private Sub SetTaiSinTokyu2()
         Dim hekiryo As Single = 0
         mh.WTaiSinTokyu = 2
         mh.TaiSinTokyu = 2
@@ -250,7 +250,7 @@ Partial Public Class maincad
         Text建物地震地域係数性能.Visible = True
         Label必要壁量係数性能R層元.Visible = True
         Label必要壁量係数性能2層元.Visible = True
-        ' iiv is shared with tgt and counts calls to either. Every second call resets it to 0 and
+        ' iiv is shared with SetTaiSinTokyu3 and counts calls to either. Every second call resets it to 0 and
         ' skips the enabling and recalculation below, so only odd-numbered calls refresh the
         ' labels.
         iiv += 1
@@ -287,7 +287,7 @@ Partial Public Class maincad
         End If
     End Sub
 
-    Private Sub tgt()
+    Private Sub SetTaiSinTokyu3()
         Dim hekiryo As Single = 0
         mh.WTaiSinTokyu = 3
         mh.TaiSinTokyu = 3
@@ -309,7 +309,7 @@ Partial Public Class maincad
         Text建物地震地域係数性能.Visible = True
         Label必要壁量係数性能R層元.Visible = True
         Label必要壁量係数性能2層元.Visible = True
-        ' Same shared counter as tgs, so alternating between grades 2 and 3 also skips every
+        ' Same shared counter as SetTaiSinTokyu2, so alternating between grades 2 and 3 also skips every
         ' second refresh.
         iiv += 1
         If iiv = 2 Then
@@ -379,9 +379,9 @@ Partial Public Class maincad
 
     ''' <summary>
     ''' Wind grade 1 clears both wind pressure coefficients to 0 and unchecks every base wind speed.
-    ''' It also resets their backgrounds, which tgv never does.
+    ''' It also resets their backgrounds, which SetTaiHuTokyu2 never does.
     ''' </summary>
-    Private Sub tgu()
+    Private Sub SetTaiHuTokyu1()
         mh.WTaiHuTokyu = 1
         Label耐風壁量係数.Text = ""
         Label風圧力係数２階.Text = ""
@@ -412,7 +412,7 @@ Partial Public Class maincad
         Radio耐風基準44.BackColor = Color.FromKnownColor(KnownColor.Control)
         Radio耐風基準46.BackColor = Color.FromKnownColor(KnownColor.Control)
     End Sub
-    Private Sub tgv()
+    Private Sub SetTaiHuTokyu2()
         mh.WTaiHuTokyu = 2
         Radio耐風等級１.BackColor = Color.FromKnownColor(KnownColor.Control)
         Radio耐風等級２.BackColor = Color.FromArgb((CType((192), Byte)), (CType((255), Byte)), (CType((255), Byte)))

@@ -4,11 +4,11 @@ Partial Public Class maincad
         Inherits System.Windows.Forms.Form
 	
     Private Sub 戻るToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 戻るToolStripMenuItem.Click
-        tgw()
+        UndoLastStep()
     End Sub
 
     '戻る
-    Private Sub tgw()
+    Private Sub UndoLastStep()
         ' Undoes the last step for the current WorkStyle and WorkSentakuSyile. CadData rows run
         ' from 1 to LineCount, with the record type in column 0. Most paths zero rows rather than
         ' remove them, then switch both undo controls off once nothing further can be undone. Each
@@ -38,8 +38,8 @@ Partial Public Class maincad
                 戻るToolStripMenuItem.Enabled = False
                 ToolStrip戻る.Enabled = False
             Else
-                tms()
-                tmr()
+                LoadUndoSnapshot()
+                DeleteUndoSnapshot()
 
                 戻るToolStripMenuItem.Enabled = False
                 ToolStrip戻る.Enabled = False
@@ -48,7 +48,7 @@ Partial Public Class maincad
         Else
             If ma.mh.WorkStyle = 0 Or ma.mh.WorkStyle = 3 Or ma.mh.WorkStyle = 5 Or ma.mh.WorkStyle = 6 Or ma.mh.WorkStyle = 7 Or ma.mh.WorkStyle = 34 Then
                 ' CopyMoveChk 1 means one row was saved in imz row 1 before a copy or move. That
-                ' is 10 columns for BunkatuData at WWorkLine, or 16 for CadData at imv. The flag
+                ' is 10 columns for BunkatuData at WWorkLine, or 16 for CadData at PickedCadRow. The flag
                 ' is then cleared, so the same row is not restored twice.
                 If ma.mh.CopyMoveChk = 1 Then
                     If ma.mh.WorkSentakuSyile = 20 Then
@@ -62,7 +62,7 @@ Partial Public Class maincad
                         i = 0
 
                         Do While i <= 15
-                            ma.mh.CadData(imv, i) = imz(1, i)
+                            ma.mh.CadData(PickedCadRow, i) = imz(1, i)
                             i = i + 1
                         Loop
                     End If
@@ -85,7 +85,7 @@ Partial Public Class maincad
                             ' Undo stays on while rows added after WorkLineCount remain. Exit Sub
                             ' skips the closing GamenSaihyoji and keeps ina for the next undo.
                             If ma.mh.WorkLineCount < ma.mh.LineCount - ina Then
-                                tll()
+                                CompactDrawingTables()
                                 GamenSaihyoji()
                                 Exit Sub
                             End If
@@ -199,9 +199,9 @@ Partial Public Class maincad
                     戻るToolStripMenuItem.Enabled = False
                     ToolStrip戻る.Enabled = False
                 End If
-' Every GoTo above lands here, so tll() runs once on each of those paths.
+' Every GoTo above lands here, so CompactDrawingTables() runs once on each of those paths.
 kokomade:
-                tll()
+                CompactDrawingTables()
 
             ElseIf (ma.mh.WorkStyle >= 8 And ma.mh.WorkStyle <= 17) Or (ma.mh.WorkStyle >= 25 And ma.mh.WorkStyle <= 30) Or (ma.mh.WorkStyle >= 40 And ma.mh.WorkStyle <= 59) Then
                 ' In these work styles only a single trailing type 4 or 41 row is taken back. Any
@@ -216,13 +216,13 @@ kokomade:
                         ToolStrip戻る.Enabled = False
                     End If
 
-                    tll()
+                    CompactDrawingTables()
                 End If
             ElseIf ma.mh.WorkStyle = 4 Then
-                ' tll() runs before the shift, unlike in the other branches. The last ina rows
+                ' CompactDrawingTables() runs before the shift, unlike in the other branches. The last ina rows
                 ' move back by iir on columns 1 and 3 and by iis on columns 2 and 4. Type 500 rows
-                ' also move on columns 12 and 13, and type 4 rows are passed to tlj() through ipj.
-                tll()
+                ' also move on columns 12 and 13, and type 4 rows are passed to DrawKabeRecordWithGridPoints() through ipj.
+                CompactDrawingTables()
 
                 If ina > 0 Then
                     For i = ma.mh.LineCount To ma.mh.LineCount - ina + 1 Step -1
@@ -233,7 +233,7 @@ kokomade:
 
                         If ma.mh.CadData(i, 0) = 4 Then
                             ipj = i
-                            tlj()
+                            DrawKabeRecordWithGridPoints()
                         ElseIf ma.mh.CadData(i, 0) = 500 Then
                             ma.mh.CadData(i, 12) = ma.mh.CadData(i, 12) - iir
                             ma.mh.CadData(i, 13) = ma.mh.CadData(i, 13) - iis
@@ -257,7 +257,7 @@ kokomade:
                     戻るToolStripMenuItem.Enabled = False
                     ToolStrip戻る.Enabled = False
                 End If
-                tlq()
+                PackMensekiLineTables()
             ElseIf ma.mh.WorkSentakuSyile = 20 And (ma.mh.WorkStyle = 20 Or ma.mh.WorkStyle = 124) Then
                 For i = 0 To 9
                     ' BunkatuData is indexed from 0, so BunkatuCount - 1 is its last row.
@@ -267,7 +267,7 @@ kokomade:
                     戻るToolStripMenuItem.Enabled = False
                     ToolStrip戻る.Enabled = False
                 End If
-                tlq()
+                PackMensekiLineTables()
             ElseIf ma.mh.WorkStyle = 19 Or ma.mh.WorkStyle = 20 Or ma.mh.WorkStyle = 23 Or ma.mh.WorkStyle = 24 Or ma.mh.WorkStyle = 200 Then
                 If ma.mh.CadData(ma.mh.LineCount, 0) = 6 Or ma.mh.CadData(ma.mh.LineCount, 0) = 7 Or ma.mh.CadData(ma.mh.LineCount, 0) = 8 Or ma.mh.CadData(ma.mh.LineCount, 0) = 9 Or ma.mh.CadData(ma.mh.LineCount, 0) = 400 Then
                     For i = 0 To 15
@@ -280,7 +280,7 @@ kokomade:
                     戻るToolStripMenuItem.Enabled = False
                     ToolStrip戻る.Enabled = False
                 End If
-                tll()
+                CompactDrawingTables()
             ElseIf ma.mh.WorkSentakuSyile = 0 And ma.mh.WorkStyle = 31 Then
                 ' iqb True means the undo applies to the polygon still being drawn with TakakuX
                 ' and TakakuY, not to stored rows. If drawFlag is False, the sub returns without
@@ -302,25 +302,25 @@ kokomade:
                                 tx(2) = Int(ma.mh.TakakuY(s)) 'TakakuY(s)
                                 tx(3) = Int(ma.mh.TakakuX(s + 1)) ' TakakuX(s + 1)
                                 tx(4) = Int(ma.mh.TakakuY(s + 1)) 'TakakuY(s + 1)
-                                Me.iny.DrawLine(tpen, tx(1), tx(2), tx(3), tx(4))
+                                Me.CanvasGraphics.DrawLine(tpen, tx(1), tx(2), tx(3), tx(4))
                             Next s
                             tpen.Dispose()
 
-                            imi = ma.mh.TakakuX(ma.mh.TakakuCount - 1)
-                            imm = ma.mh.TakakuY(ma.mh.TakakuCount - 1)
+                            DragStartX = ma.mh.TakakuX(ma.mh.TakakuCount - 1)
+                            DragStartY = ma.mh.TakakuY(ma.mh.TakakuCount - 1)
 
-                            ioe = main_bord.Width
-                            iof = main_bord.Height
-                            ioe = Int(ioe / ma.mh.scaleFactor)
-                            iof = Int(iof / ma.mh.scaleFactor)
+                            BoardPlanWidth = main_bord.Width
+                            BoardPlanHeight = main_bord.Height
+                            BoardPlanWidth = Int(BoardPlanWidth / ma.mh.scaleFactor)
+                            BoardPlanHeight = Int(BoardPlanHeight / ma.mh.scaleFactor)
 
                             ' ii and j hold the model X of the board's left edge and the model Y
                             ' of its top edge. ptStart is the last kept point turned back into
                             ' board pixels, with Y flipped. Example: width 800, height 600,
-                            ' scaleFactor 2, GentenX and GentenY 0 give ioe 400, iof 300, ii -200
+                            ' scaleFactor 2, GentenX and GentenY 0 give BoardPlanWidth 400, BoardPlanHeight 300, ii -200
                             ' and j 150, so point (50, 50) maps to (500, 200).
-                            ii = Int(((0 - ioe) / 2 - ioe * ma.mh.GentenX))
-                            j = Int(((iof) / 2 + iof * ma.mh.GentenY))
+                            ii = Int(((0 - BoardPlanWidth) / 2 - BoardPlanWidth * ma.mh.GentenX))
+                            j = Int(((BoardPlanHeight) / 2 + BoardPlanHeight * ma.mh.GentenY))
                             ma.mh.ptStart.X = (ma.mh.TakakuX(ma.mh.TakakuCount - 1) - ii) * ma.mh.scaleFactor
                             ma.mh.ptStart.Y = (j - ma.mh.TakakuY(ma.mh.TakakuCount - 1)) * ma.mh.scaleFactor
                             ma.mh.drawFlag = True
@@ -360,11 +360,11 @@ kokomade:
                         Next i
                         ma.mh.TakakuYukaCount = ma.mh.TakakuYukaCount - 1
                     End If
-                    tll()
+                    CompactDrawingTables()
 
                     ' Undo stays on only if the new last row is still a type 500 row of the now
                     ' newest group and rows remain past WorkLineCount. This check runs after
-                    ' tll().
+                    ' CompactDrawingTables().
                     If ma.mh.CadData(ma.mh.LineCount, 0) = 500 And ma.mh.CadData(ma.mh.LineCount, 9) = ma.mh.TakakuYukaCount And ma.mh.WorkLineCount < ma.mh.LineCount Then
 
                     Else
@@ -386,20 +386,20 @@ kokomade:
                                 tx1(2) = Int(ma.mh.TakakuY(s)) 'TakakuY(s)
                                 tx1(3) = Int(ma.mh.TakakuX(s + 1)) ' TakakuX(s + 1)
                                 tx1(4) = Int(ma.mh.TakakuY(s + 1)) 'TakakuY(s + 1)
-                                Me.iny.DrawLine(tpen1, tx1(1), tx1(2), tx1(3), tx1(4))
+                                Me.CanvasGraphics.DrawLine(tpen1, tx1(1), tx1(2), tx1(3), tx1(4))
                             Next s
                             tpen1.Dispose()
 
-                            imi = ma.mh.TakakuX(ma.mh.TakakuCount - 1)
-                            imm = ma.mh.TakakuY(ma.mh.TakakuCount - 1)
+                            DragStartX = ma.mh.TakakuX(ma.mh.TakakuCount - 1)
+                            DragStartY = ma.mh.TakakuY(ma.mh.TakakuCount - 1)
 
-                            ioe = main_bord.Width
-                            iof = main_bord.Height
-                            ioe = Int(ioe / ma.mh.scaleFactor)
-                            iof = Int(iof / ma.mh.scaleFactor)
+                            BoardPlanWidth = main_bord.Width
+                            BoardPlanHeight = main_bord.Height
+                            BoardPlanWidth = Int(BoardPlanWidth / ma.mh.scaleFactor)
+                            BoardPlanHeight = Int(BoardPlanHeight / ma.mh.scaleFactor)
 
-                            ii = Int(((0 - ioe) / 2 - ioe * ma.mh.GentenX))
-                            j = Int(((iof) / 2 + iof * ma.mh.GentenY))
+                            ii = Int(((0 - BoardPlanWidth) / 2 - BoardPlanWidth * ma.mh.GentenX))
+                            j = Int(((BoardPlanHeight) / 2 + BoardPlanHeight * ma.mh.GentenY))
                             ma.mh.ptStart.X = (ma.mh.TakakuX(ma.mh.TakakuCount - 1) - ii) * ma.mh.scaleFactor
                             ma.mh.ptStart.Y = (j - ma.mh.TakakuY(ma.mh.TakakuCount - 1)) * ma.mh.scaleFactor
                             ma.mh.drawFlag = True
@@ -428,7 +428,7 @@ kokomade:
                         Next i
                         ma.mh.YukaGoseiCount = ma.mh.YukaGoseiCount - 1
                     End If
-                    tll()
+                    CompactDrawingTables()
                     If ma.mh.CadData(ma.mh.LineCount, 0) = 13 And ma.mh.CadData(ma.mh.LineCount, 9) = ma.mh.YukaGoseiCount And ma.mh.WorkLineCount < ma.mh.LineCount Then
 
                     Else
@@ -463,10 +463,10 @@ kokomade:
 
             ElseIf ma.mh.WorkSentakuSyile = 11 And ma.mh.WorkStyle = 110 Then
                 If ma.mh.SankakuDataCount > 0 Then
-                    tms()
-                    tmr()
+                    LoadUndoSnapshot()
+                    DeleteUndoSnapshot()
                     For i = 1 To ma.mh.LineCount
-                        ' After tms() and tmr(), type 13 rows get column 7 set to 28.
+                        ' After LoadUndoSnapshot() and DeleteUndoSnapshot(), type 13 rows get column 7 set to 28.
                         ' SankakuDataCount is reset, so this runs only once.
                         If ma.mh.CadData(i, 0) = 13 Then
                             ma.mh.CadData(i, 7) = 28
@@ -494,7 +494,7 @@ kokomade:
                         戻るToolStripMenuItem.Enabled = False
                     End If
 
-                    teb()
+                    RenumberSinLines()
                     GamenSaihyoji()
 
                 Else
@@ -515,20 +515,20 @@ kokomade:
                                 tx2(2) = Int(ma.mh.TakakuY(s)) 'TakakuY(s)
                                 tx2(3) = Int(ma.mh.TakakuX(s + 1)) ' TakakuX(s + 1)
                                 tx2(4) = Int(ma.mh.TakakuY(s + 1)) 'TakakuY(s + 1)
-                                Me.iny.DrawLine(tpen2, tx2(1), tx2(2), tx2(3), tx2(4))
+                                Me.CanvasGraphics.DrawLine(tpen2, tx2(1), tx2(2), tx2(3), tx2(4))
                             Next s
                             tpen2.Dispose()
 
-                            imi = ma.mh.TakakuX(ma.mh.TakakuCount - 1)
-                            imm = ma.mh.TakakuY(ma.mh.TakakuCount - 1)
+                            DragStartX = ma.mh.TakakuX(ma.mh.TakakuCount - 1)
+                            DragStartY = ma.mh.TakakuY(ma.mh.TakakuCount - 1)
 
-                            ioe = main_bord.Width
-                            iof = main_bord.Height
-                            ioe = Int(ioe / ma.mh.scaleFactor)
-                            iof = Int(iof / ma.mh.scaleFactor)
+                            BoardPlanWidth = main_bord.Width
+                            BoardPlanHeight = main_bord.Height
+                            BoardPlanWidth = Int(BoardPlanWidth / ma.mh.scaleFactor)
+                            BoardPlanHeight = Int(BoardPlanHeight / ma.mh.scaleFactor)
 
-                            ii = Int(((0 - ioe) / 2 - ioe * ma.mh.GentenX))
-                            j = Int(((iof) / 2 + iof * ma.mh.GentenY))
+                            ii = Int(((0 - BoardPlanWidth) / 2 - BoardPlanWidth * ma.mh.GentenX))
+                            j = Int(((BoardPlanHeight) / 2 + BoardPlanHeight * ma.mh.GentenY))
                             ma.mh.ptStart.X = (ma.mh.TakakuX(ma.mh.TakakuCount - 1) - ii) * ma.mh.scaleFactor
                             ma.mh.ptStart.Y = (j - ma.mh.TakakuY(ma.mh.TakakuCount - 1)) * ma.mh.scaleFactor
                             ma.mh.drawFlag = True
@@ -563,7 +563,7 @@ kokomade:
                         ma.mh.YukaKukakuCount = ma.mh.YukaKukakuCount - 1
                     End If
 
-                    tll()
+                    CompactDrawingTables()
 
                     If ma.mh.CadData(ma.mh.LineCount, 0) = 14 And ma.mh.CadData(ma.mh.LineCount, 9) = ma.mh.YukaKukakuCount And ma.mh.WorkLineCount < ma.mh.LineCount Then
 
@@ -588,8 +588,8 @@ kokomade:
                 ToolStrip戻る.Enabled = False
             ElseIf ma.mh.WorkSentakuSyile = 8 And ma.mh.WorkStyle = 110 Then
                 If ma.mh.SankakuDataCount > 0 Then
-                    tms()
-                    tmr()
+                    LoadUndoSnapshot()
+                    DeleteUndoSnapshot()
                     For i = 1 To ma.mh.LineCount
                         ' Type 14 rows get column 7 set to 44 when column 6 is 1, and to 45 when
                         ' it is 2. Other column 6 values are left as they are.
@@ -637,20 +637,20 @@ kokomade:
                                 tx3(2) = Int(ma.mh.TakakuY(s)) 'TakakuY(s)
                                 tx3(3) = Int(ma.mh.TakakuX(s + 1)) ' TakakuX(s + 1)
                                 tx3(4) = Int(ma.mh.TakakuY(s + 1)) 'TakakuY(s + 1)
-                                Me.iny.DrawLine(tpen3, tx3(1), tx3(2), tx3(3), tx3(4))
+                                Me.CanvasGraphics.DrawLine(tpen3, tx3(1), tx3(2), tx3(3), tx3(4))
                             Next s
                             tpen3.Dispose()
 
-                            imi = ma.mh.TakakuX(ma.mh.TakakuCount - 1)
-                            imm = ma.mh.TakakuY(ma.mh.TakakuCount - 1)
+                            DragStartX = ma.mh.TakakuX(ma.mh.TakakuCount - 1)
+                            DragStartY = ma.mh.TakakuY(ma.mh.TakakuCount - 1)
 
-                            ioe = main_bord.Width
-                            iof = main_bord.Height
-                            ioe = Int(ioe / ma.mh.scaleFactor)
-                            iof = Int(iof / ma.mh.scaleFactor)
+                            BoardPlanWidth = main_bord.Width
+                            BoardPlanHeight = main_bord.Height
+                            BoardPlanWidth = Int(BoardPlanWidth / ma.mh.scaleFactor)
+                            BoardPlanHeight = Int(BoardPlanHeight / ma.mh.scaleFactor)
 
-                            ii = Int(((0 - ioe) / 2 - ioe * ma.mh.GentenX))
-                            j = Int(((iof) / 2 + iof * ma.mh.GentenY))
+                            ii = Int(((0 - BoardPlanWidth) / 2 - BoardPlanWidth * ma.mh.GentenX))
+                            j = Int(((BoardPlanHeight) / 2 + BoardPlanHeight * ma.mh.GentenY))
                             ma.mh.ptStart.X = (ma.mh.TakakuX(ma.mh.TakakuCount - 1) - ii) * ma.mh.scaleFactor
                             ma.mh.ptStart.Y = (j - ma.mh.TakakuY(ma.mh.TakakuCount - 1)) * ma.mh.scaleFactor
                             ma.mh.drawFlag = True
@@ -680,7 +680,7 @@ kokomade:
                         Next i
                         ma.mh.KobetuMensekiCount = ma.mh.KobetuMensekiCount - 1
                     End If
-                    tlq()
+                    PackMensekiLineTables()
                     If ma.mh.KobetuMensekiCount > 0 AndAlso ma.mh.MensekiData(ma.mh.MensekiCount - 1, 8) = ma.mh.KobetuMensekiCount Then
                     Else
                         戻るToolStripMenuItem.Enabled = False
@@ -693,8 +693,8 @@ kokomade:
                 Exit Sub
             ElseIf ma.mh.WorkSentakuSyile = 12 And ma.mh.WorkStyle = 110 Then
                 If ma.mh.SankakuDataCount > 0 Then
-                    tms()
-                    tmr()
+                    LoadUndoSnapshot()
+                    DeleteUndoSnapshot()
                     ma.mh.SankakuDataCount = 0
                     戻るToolStripMenuItem.Enabled = False
                     ToolStrip戻る.Enabled = False
@@ -717,12 +717,12 @@ kokomade:
                                     tx4(2) = Int(ma.mh.TakakuY(s)) 'TakakuY(s)
                                     tx4(3) = Int(ma.mh.TakakuX(s + 1)) ' TakakuX(s + 1)
                                     tx4(4) = Int(ma.mh.TakakuY(s + 1)) 'TakakuY(s + 1)
-                                    Me.iny.DrawLine(tpen4, tx4(1), tx4(2), tx4(3), tx4(4))
+                                    Me.CanvasGraphics.DrawLine(tpen4, tx4(1), tx4(2), tx4(3), tx4(4))
                                 Next s
                             End If
                             tpen4.Dispose()
-                            imi = ma.mh.TakakuX(ma.mh.TakakuCount - 1)
-                            imm = ma.mh.TakakuY(ma.mh.TakakuCount - 1)
+                            DragStartX = ma.mh.TakakuX(ma.mh.TakakuCount - 1)
+                            DragStartY = ma.mh.TakakuY(ma.mh.TakakuCount - 1)
 
                             ' ptStart is taken from ipc, not worked out from scaleFactor and the
                             ' origin as in the other polygon branches.
@@ -759,7 +759,7 @@ kokomade:
                         End If
                     Next i
                     ma.mh.JusokuCount = ma.mh.JusokuCount - j
-                    tdh()
+                    CompactJusokuData()
 
                     If ma.mh.JusokuCount = 0 Then
                         ma.mh.JusokuChk = False
@@ -773,8 +773,8 @@ kokomade:
                 End If
             ElseIf (ma.mh.WorkSentakuSyile = 0 Or ma.mh.WorkSentakuSyile = 1 Or ma.mh.WorkSentakuSyile = 9 Or ma.mh.WorkSentakuSyile = 3 Or ma.mh.WorkSentakuSyile = 4 Or ma.mh.WorkSentakuSyile = 6) And ma.mh.WorkStyle = 110 Then
                 If ma.mh.SankakuDataCount > 0 Then
-                    tms()
-                    tmr()
+                    LoadUndoSnapshot()
+                    DeleteUndoSnapshot()
                     ma.mh.SankakuDataCount = 0
                     戻るToolStripMenuItem.Enabled = False
                     ToolStrip戻る.Enabled = False

@@ -69,11 +69,11 @@ Partial Public Class maincad
                 inn(5) = mh.YukaZokuSei
                 inn(6) = mh.SitumeiHyoji
                 mh.HozonCHK = True
-                ' A row whose column 0 is 1 gets the full redraw. Any other row takes tjf instead.
+                ' A row whose column 0 is 1 gets the full redraw. Any other row takes SelectSmallestElement instead.
                 If mh.CadData(mh.WWorkLine, 0) = 1 Then
                     GamenSaihyoji()
                 Else
-                    tjf()
+                    SelectSmallestElement()
                 End If
             End If
         ElseIf mh.WorkSentakuSyile = 6 Then '筋交い入力の場合
@@ -90,7 +90,7 @@ Partial Public Class maincad
                 inn(4) = mh.KoyaTakasa
                 inn(5) = mh.TaiyoPanel
                 mh.HozonCHK = True
-                tjf()
+                SelectSmallestElement()
             End If
         ElseIf mh.WorkSentakuSyile = 3 Then '窓入力の場合
             ''    モジュール順
@@ -242,15 +242,15 @@ Partial Public Class maincad
         ' The limit is JidoHozonTime times 60 counts, so a setting of 5 saves after 300. A setting
         ' of 0 or less saves on every pass.
         If mh.HozonTime >= (mh.JidoHozonTime * 60) Then
-            ' iok stays True only while the save runs.
-            iok = True
+            ' AutoSaveRunning stays True only while the save runs.
+            AutoSaveRunning = True
             mh.FileChk = 3
             ' With nothing unsaved, no file is written, but the counter still resets below, so the
             ' next check waits a full interval.
             If mh.HozonCHK Then
                 savefileALL()
             End If
-            iok = False
+            AutoSaveRunning = False
             mh.HozonTime = 0
         End If
     End Sub

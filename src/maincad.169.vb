@@ -3,7 +3,7 @@ Imports System.IO
 
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
-    Private iqh As String
+    Private LoadFileNameOverride As String
 
     Private Sub tgy()
 
@@ -24,7 +24,7 @@ Partial Public Class maincad
 
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor            'カーソルを砂時計に
         ' FileChk picks the source. 100 reads KihonFolder & khn without a header check. 110 uses
-        ' the first ListBox1 item, 111 uses RirekiName, and any other value uses iqh or the
+        ' the first ListBox1 item, 111 uses RirekiName, and any other value uses LoadFileNameOverride or the
         ' dialog's file.
         If FileChk = 100 Then
             wFile = KihonFolder & ml.khn
@@ -115,9 +115,9 @@ i5:
                 Exit Sub
             End If
         Else
-            ' A non-empty iqh takes precedence over the dialog's file name.
-            If iqh <> "" Then
-                wFile = iqh
+            ' A non-empty LoadFileNameOverride takes precedence over the dialog's file name.
+            If LoadFileNameOverride <> "" Then
+                wFile = LoadFileNameOverride
             Else
                 wFile = OpenFileDialog1.FileName
             End If
@@ -155,7 +155,7 @@ i1:
         GroupBox49.Visible = False
         Group壁率比面積.Visible = False
         Panel設計概要.Visible = False
-        iix = True
+        AutoCalcRunning = True
 
         ' Floor i (1 to 3) uses nine values at 35600 + (i-1)*10 + 0..8. Example: the floor 2
         ' balcony area is wXY(35611). The same reads repeat at 756, and both must keep these
@@ -1226,8 +1226,8 @@ TUIKA:
         stuwwxy = HozonCHK
         GaiyoSetteiCHK = False
         JUNKabeSetteiCHK = False
-        Call toy()
-        ' These copies are taken right after toy has run.
+        Call CalcYukaMensekiPerStorey()
+        ' These copies are taken right after CalcYukaMensekiPerStorey has run.
         For i = 1 To 3
             ikb(i) = 重床面積(i)                                       '重床面積の保存
             ikc(i) = 重ＢＡＬ面積(i)                                   '重ＢＡＬ面積の保存
@@ -1368,7 +1368,7 @@ JUNKaiko1:
         End If
 
         Panel設計概要.Visible = True
-        iix = False
+        AutoCalcRunning = False
 
         ' An empty project stops here. It skips the building weight step, the closing messages and
         ' setting the save flags.
@@ -1392,7 +1392,7 @@ JUNKaiko1:
         End If
 
         '建物重量計算
-        Call tky()
+        Call CheckShortKabeAndRenkabe()
         If 体験版Chk = False Then
             MessageBox.Show(ml.ErrorMessage17, ml.msg2, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
             HozonCHK = True
@@ -1440,7 +1440,7 @@ ERRR_EXIT:
         If SaisyoYomiChk = False Then
             MessageBox.Show(ml.ErrorMessage09, ml.msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
-        iix = False
+        AutoCalcRunning = False
         ioj = True
         Call FileNew()
         ioj = False

@@ -265,47 +265,47 @@ Partial Public Class maincad
                     End If
                 ElseIf ma.mh.WorkStyle = 5 Or ma.mh.WorkStyle = 6 Then
                     ' Each imz row i gives the two endpoints ptSakuzu(2i - 2) and ptSakuzu(2i -
-                    ' 1), relative to imi and imm with Y negated, not to the view edges. Rows 1 to
+                    ' 1), relative to DragStartX and DragStartY with Y negated, not to the view edges. Rows 1 to
                     ' 4 are used when SutiNyurokuData(16) is 0 and rows 1 to 3 otherwise. Other
                     ' WorkSentakuSyile values use rows 1 to ina, so ptSakuzu must hold 2 * ina
-                    ' points. Example: imz(1, 1) "1500", imi 1000 and scale 0.04 give X 20.
+                    ' points. Example: imz(1, 1) "1500", DragStartX 1000 and scale 0.04 give X 20.
                     If ma.mh.WorkSentakuSyile = 0 Or ma.mh.WorkSentakuSyile = 6 Then
                         If ma.mh.SutiNyurokuData(16) = 0 Then
                             For iD = 1 To 4
                                 ' Val reads the numeric start of the text and gives 0 when there
                                 ' is none. Int rounds down before Y is negated, so a Y offset of
                                 ' 12.6 becomes -12, not -13.
-                                ma.mh.ptSakuzu(iD * 2 - 2).X = Int((Val(imz(iD, 1)) - imi) * ma.mh.scaleFactor)
-                                ma.mh.ptSakuzu(iD * 2 - 2).Y = -Int((Val(imz(iD, 2)) - imm) * ma.mh.scaleFactor)
-                                ma.mh.ptSakuzu(iD * 2 - 1).X = Int((Val(imz(iD, 3)) - imi) * ma.mh.scaleFactor)
-                                ma.mh.ptSakuzu(iD * 2 - 1).Y = -Int((Val(imz(iD, 4)) - imm) * ma.mh.scaleFactor)
+                                ma.mh.ptSakuzu(iD * 2 - 2).X = Int((Val(imz(iD, 1)) - DragStartX) * ma.mh.scaleFactor)
+                                ma.mh.ptSakuzu(iD * 2 - 2).Y = -Int((Val(imz(iD, 2)) - DragStartY) * ma.mh.scaleFactor)
+                                ma.mh.ptSakuzu(iD * 2 - 1).X = Int((Val(imz(iD, 3)) - DragStartX) * ma.mh.scaleFactor)
+                                ma.mh.ptSakuzu(iD * 2 - 1).Y = -Int((Val(imz(iD, 4)) - DragStartY) * ma.mh.scaleFactor)
                             Next
                         Else
                             For iE = 1 To 3
-                                ma.mh.ptSakuzu(iE * 2 - 2).X = Int((Val(imz(iE, 1)) - imi) * ma.mh.scaleFactor)
-                                ma.mh.ptSakuzu(iE * 2 - 2).Y = -Int((Val(imz(iE, 2)) - imm) * ma.mh.scaleFactor)
-                                ma.mh.ptSakuzu(iE * 2 - 1).X = Int((Val(imz(iE, 3)) - imi) * ma.mh.scaleFactor)
-                                ma.mh.ptSakuzu(iE * 2 - 1).Y = -Int((Val(imz(iE, 4)) - imm) * ma.mh.scaleFactor)
+                                ma.mh.ptSakuzu(iE * 2 - 2).X = Int((Val(imz(iE, 1)) - DragStartX) * ma.mh.scaleFactor)
+                                ma.mh.ptSakuzu(iE * 2 - 2).Y = -Int((Val(imz(iE, 2)) - DragStartY) * ma.mh.scaleFactor)
+                                ma.mh.ptSakuzu(iE * 2 - 1).X = Int((Val(imz(iE, 3)) - DragStartX) * ma.mh.scaleFactor)
+                                ma.mh.ptSakuzu(iE * 2 - 1).Y = -Int((Val(imz(iE, 4)) - DragStartY) * ma.mh.scaleFactor)
                             Next
                         End If
                     Else
                         For [iF] = 1 To ina
-                            ma.mh.ptSakuzu([iF] * 2 - 2).X = Int((Val(imz([iF], 1)) - imi) * ma.mh.scaleFactor)
-                            ma.mh.ptSakuzu([iF] * 2 - 2).Y = -Int((Val(imz([iF], 2)) - imm) * ma.mh.scaleFactor)
-                            ma.mh.ptSakuzu([iF] * 2 - 1).X = Int((Val(imz([iF], 3)) - imi) * ma.mh.scaleFactor)
-                            ma.mh.ptSakuzu([iF] * 2 - 1).Y = -Int((Val(imz([iF], 4)) - imm) * ma.mh.scaleFactor)
+                            ma.mh.ptSakuzu([iF] * 2 - 2).X = Int((Val(imz([iF], 1)) - DragStartX) * ma.mh.scaleFactor)
+                            ma.mh.ptSakuzu([iF] * 2 - 2).Y = -Int((Val(imz([iF], 2)) - DragStartY) * ma.mh.scaleFactor)
+                            ma.mh.ptSakuzu([iF] * 2 - 1).X = Int((Val(imz([iF], 3)) - DragStartX) * ma.mh.scaleFactor)
+                            ma.mh.ptSakuzu([iF] * 2 - 1).Y = -Int((Val(imz([iF], 4)) - DragStartY) * ma.mh.scaleFactor)
                         Next
                     End If
                     ma.mh.ptStart.X = (dGPX - iW) * ma.mh.scaleFactor
                     ma.mh.ptStart.Y = (iH - dGPY) * ma.mh.scaleFactor
                 ElseIf ma.mh.WorkStyle = 18 Then
-                    ' CadData row imv holds the line's two endpoints in columns 1 to 4, and ipf
+                    ' CadData row PickedCadRow holds the line's two endpoints in columns 1 to 4, and ipf
                     ' and ipg follow them in screen coordinates.
-                    ipf.X = Int((Val(ma.mh.CadData(imv, 1)) - iW) * ma.mh.scaleFactor)
-                    ipf.Y = Int((iH - Val(ma.mh.CadData(imv, 2))) * ma.mh.scaleFactor)
+                    ipf.X = Int((Val(ma.mh.CadData(PickedCadRow, 1)) - iW) * ma.mh.scaleFactor)
+                    ipf.Y = Int((iH - Val(ma.mh.CadData(PickedCadRow, 2))) * ma.mh.scaleFactor)
                     ipf = main_bord.PointToScreen(ipf)
-                    ipg.X = Int((Val(ma.mh.CadData(imv, 3)) - iW) * ma.mh.scaleFactor)
-                    ipg.Y = Int((iH - Val(ma.mh.CadData(imv, 4))) * ma.mh.scaleFactor)
+                    ipg.X = Int((Val(ma.mh.CadData(PickedCadRow, 3)) - iW) * ma.mh.scaleFactor)
+                    ipg.Y = Int((iH - Val(ma.mh.CadData(PickedCadRow, 4))) * ma.mh.scaleFactor)
                     ipg = main_bord.PointToScreen(ipg)
                 ElseIf ma.mh.WorkStyle = 21 Or ma.mh.WorkStyle = 22 Or ma.mh.WorkStyle = 31 Then
                     ' ipe marks TakakuX(1) and ptStart the last point at TakakuCount - 1, so
@@ -385,36 +385,36 @@ Partial Public Class maincad
                     If ma.mh.WorkSentakuSyile = 0 Or ma.mh.WorkSentakuSyile = 6 Then
                         If ma.mh.SutiNyurokuData(16) = 0 Then
                             For iG = 1 To 4
-                                ma.mh.ptSakuzu(iG * 2 - 2).X = Int((Val(imz(iG, 1)) - imi) * ma.mh.scaleFactor)
-                                ma.mh.ptSakuzu(iG * 2 - 2).Y = -Int((Val(imz(iG, 2)) - imm) * ma.mh.scaleFactor)
-                                ma.mh.ptSakuzu(iG * 2 - 1).X = Int((Val(imz(iG, 3)) - imi) * ma.mh.scaleFactor)
-                                ma.mh.ptSakuzu(iG * 2 - 1).Y = -Int((Val(imz(iG, 4)) - imm) * ma.mh.scaleFactor)
+                                ma.mh.ptSakuzu(iG * 2 - 2).X = Int((Val(imz(iG, 1)) - DragStartX) * ma.mh.scaleFactor)
+                                ma.mh.ptSakuzu(iG * 2 - 2).Y = -Int((Val(imz(iG, 2)) - DragStartY) * ma.mh.scaleFactor)
+                                ma.mh.ptSakuzu(iG * 2 - 1).X = Int((Val(imz(iG, 3)) - DragStartX) * ma.mh.scaleFactor)
+                                ma.mh.ptSakuzu(iG * 2 - 1).Y = -Int((Val(imz(iG, 4)) - DragStartY) * ma.mh.scaleFactor)
                             Next
                         Else
                             For iM = 1 To 3
-                                ma.mh.ptSakuzu(iM * 2 - 2).X = Int((Val(imz(iM, 1)) - imi) * ma.mh.scaleFactor)
-                                ma.mh.ptSakuzu(iM * 2 - 2).Y = -Int((Val(imz(iM, 2)) - imm) * ma.mh.scaleFactor)
-                                ma.mh.ptSakuzu(iM * 2 - 1).X = Int((Val(imz(iM, 3)) - imi) * ma.mh.scaleFactor)
-                                ma.mh.ptSakuzu(iM * 2 - 1).Y = -Int((Val(imz(iM, 4)) - imm) * ma.mh.scaleFactor)
+                                ma.mh.ptSakuzu(iM * 2 - 2).X = Int((Val(imz(iM, 1)) - DragStartX) * ma.mh.scaleFactor)
+                                ma.mh.ptSakuzu(iM * 2 - 2).Y = -Int((Val(imz(iM, 2)) - DragStartY) * ma.mh.scaleFactor)
+                                ma.mh.ptSakuzu(iM * 2 - 1).X = Int((Val(imz(iM, 3)) - DragStartX) * ma.mh.scaleFactor)
+                                ma.mh.ptSakuzu(iM * 2 - 1).Y = -Int((Val(imz(iM, 4)) - DragStartY) * ma.mh.scaleFactor)
                             Next
                         End If
                     Else
                         For iI = 1 To ina
-                            ma.mh.ptSakuzu(iI * 2 - 2).X = Int((Val(imz(iI, 1)) - imi) * ma.mh.scaleFactor)
-                            ma.mh.ptSakuzu(iI * 2 - 2).Y = -Int((Val(imz(iI, 2)) - imm) * ma.mh.scaleFactor)
-                            ma.mh.ptSakuzu(iI * 2 - 1).X = Int((Val(imz(iI, 3)) - imi) * ma.mh.scaleFactor)
-                            ma.mh.ptSakuzu(iI * 2 - 1).Y = -Int((Val(imz(iI, 4)) - imm) * ma.mh.scaleFactor)
+                            ma.mh.ptSakuzu(iI * 2 - 2).X = Int((Val(imz(iI, 1)) - DragStartX) * ma.mh.scaleFactor)
+                            ma.mh.ptSakuzu(iI * 2 - 2).Y = -Int((Val(imz(iI, 2)) - DragStartY) * ma.mh.scaleFactor)
+                            ma.mh.ptSakuzu(iI * 2 - 1).X = Int((Val(imz(iI, 3)) - DragStartX) * ma.mh.scaleFactor)
+                            ma.mh.ptSakuzu(iI * 2 - 1).Y = -Int((Val(imz(iI, 4)) - DragStartY) * ma.mh.scaleFactor)
                         Next
                     End If
                     ma.mh.ptStart.X = (dGPX - iW) * ma.mh.scaleFactor
                     ma.mh.ptStart.Y = (iH - dGPY) * ma.mh.scaleFactor
 
                 ElseIf ma.mh.WorkStyle = 18 Then
-                    ipf.X = Int((Val(ma.mh.CadData(imv, 1)) - iW) * ma.mh.scaleFactor)
-                    ipf.Y = Int((iH - Val(ma.mh.CadData(imv, 2))) * ma.mh.scaleFactor)
+                    ipf.X = Int((Val(ma.mh.CadData(PickedCadRow, 1)) - iW) * ma.mh.scaleFactor)
+                    ipf.Y = Int((iH - Val(ma.mh.CadData(PickedCadRow, 2))) * ma.mh.scaleFactor)
                     ipf = main_bord.PointToScreen(ipf)
-                    ipg.X = Int((Val(ma.mh.CadData(imv, 3)) - iW) * ma.mh.scaleFactor)
-                    ipg.Y = Int((iH - Val(ma.mh.CadData(imv, 4))) * ma.mh.scaleFactor)
+                    ipg.X = Int((Val(ma.mh.CadData(PickedCadRow, 3)) - iW) * ma.mh.scaleFactor)
+                    ipg.Y = Int((iH - Val(ma.mh.CadData(PickedCadRow, 4))) * ma.mh.scaleFactor)
                     ipg = main_bord.PointToScreen(ipg)
                 ElseIf ma.mh.WorkStyle = 21 Or ma.mh.WorkStyle = 22 Or ma.mh.WorkStyle = 31 Then
                     ipe.X = (ma.mh.TakakuX(1) - iW) * ma.mh.scaleFactor
@@ -476,35 +476,35 @@ Partial Public Class maincad
                     If ma.mh.WorkSentakuSyile = 0 Or ma.mh.WorkSentakuSyile = 6 Then
                         If ma.mh.SutiNyurokuData(16) = 0 Then
                             For iJ = 1 To 4
-                                ma.mh.ptSakuzu(iJ * 2 - 2).X = Int((Val(imz(iJ, 1)) - imi) * ma.mh.scaleFactor)
-                                ma.mh.ptSakuzu(iJ * 2 - 2).Y = -Int((Val(imz(iJ, 2)) - imm) * ma.mh.scaleFactor)
-                                ma.mh.ptSakuzu(iJ * 2 - 1).X = Int((Val(imz(iJ, 3)) - imi) * ma.mh.scaleFactor)
-                                ma.mh.ptSakuzu(iJ * 2 - 1).Y = -Int((Val(imz(iJ, 4)) - imm) * ma.mh.scaleFactor)
+                                ma.mh.ptSakuzu(iJ * 2 - 2).X = Int((Val(imz(iJ, 1)) - DragStartX) * ma.mh.scaleFactor)
+                                ma.mh.ptSakuzu(iJ * 2 - 2).Y = -Int((Val(imz(iJ, 2)) - DragStartY) * ma.mh.scaleFactor)
+                                ma.mh.ptSakuzu(iJ * 2 - 1).X = Int((Val(imz(iJ, 3)) - DragStartX) * ma.mh.scaleFactor)
+                                ma.mh.ptSakuzu(iJ * 2 - 1).Y = -Int((Val(imz(iJ, 4)) - DragStartY) * ma.mh.scaleFactor)
                             Next
                         Else
                             For iK = 1 To 3
-                                ma.mh.ptSakuzu(iK * 2 - 2).X = Int((Val(imz(iK, 1)) - imi) * ma.mh.scaleFactor)
-                                ma.mh.ptSakuzu(iK * 2 - 2).Y = -Int((Val(imz(iK, 2)) - imm) * ma.mh.scaleFactor)
-                                ma.mh.ptSakuzu(iK * 2 - 1).X = Int((Val(imz(iK, 3)) - imi) * ma.mh.scaleFactor)
-                                ma.mh.ptSakuzu(iK * 2 - 1).Y = -Int((Val(imz(iK, 4)) - imm) * ma.mh.scaleFactor)
+                                ma.mh.ptSakuzu(iK * 2 - 2).X = Int((Val(imz(iK, 1)) - DragStartX) * ma.mh.scaleFactor)
+                                ma.mh.ptSakuzu(iK * 2 - 2).Y = -Int((Val(imz(iK, 2)) - DragStartY) * ma.mh.scaleFactor)
+                                ma.mh.ptSakuzu(iK * 2 - 1).X = Int((Val(imz(iK, 3)) - DragStartX) * ma.mh.scaleFactor)
+                                ma.mh.ptSakuzu(iK * 2 - 1).Y = -Int((Val(imz(iK, 4)) - DragStartY) * ma.mh.scaleFactor)
                             Next
                         End If
                     Else
                         For iL = 1 To ina
-                            ma.mh.ptSakuzu(iL * 2 - 2).X = Int((Val(imz(iL, 1)) - imi) * ma.mh.scaleFactor)
-                            ma.mh.ptSakuzu(iL * 2 - 2).Y = -Int((Val(imz(iL, 2)) - imm) * ma.mh.scaleFactor)
-                            ma.mh.ptSakuzu(iL * 2 - 1).X = Int((Val(imz(iL, 3)) - imi) * ma.mh.scaleFactor)
-                            ma.mh.ptSakuzu(iL * 2 - 1).Y = -Int((Val(imz(iL, 4)) - imm) * ma.mh.scaleFactor)
+                            ma.mh.ptSakuzu(iL * 2 - 2).X = Int((Val(imz(iL, 1)) - DragStartX) * ma.mh.scaleFactor)
+                            ma.mh.ptSakuzu(iL * 2 - 2).Y = -Int((Val(imz(iL, 2)) - DragStartY) * ma.mh.scaleFactor)
+                            ma.mh.ptSakuzu(iL * 2 - 1).X = Int((Val(imz(iL, 3)) - DragStartX) * ma.mh.scaleFactor)
+                            ma.mh.ptSakuzu(iL * 2 - 1).Y = -Int((Val(imz(iL, 4)) - DragStartY) * ma.mh.scaleFactor)
                         Next
                     End If
                     ma.mh.ptStart.X = (dGPX - iW) * ma.mh.scaleFactor
                     ma.mh.ptStart.Y = (iH - dGPY) * ma.mh.scaleFactor
                 ElseIf ma.mh.WorkStyle = 18 Then
-                    ipf.X = Int((Val(ma.mh.CadData(imv, 1)) - iW) * ma.mh.scaleFactor)
-                    ipf.Y = Int((iH - Val(ma.mh.CadData(imv, 2))) * ma.mh.scaleFactor)
+                    ipf.X = Int((Val(ma.mh.CadData(PickedCadRow, 1)) - iW) * ma.mh.scaleFactor)
+                    ipf.Y = Int((iH - Val(ma.mh.CadData(PickedCadRow, 2))) * ma.mh.scaleFactor)
                     ipf = main_bord.PointToScreen(ipf)
-                    ipg.X = Int((Val(ma.mh.CadData(imv, 3)) - iW) * ma.mh.scaleFactor)
-                    ipg.Y = Int((iH - Val(ma.mh.CadData(imv, 4))) * ma.mh.scaleFactor)
+                    ipg.X = Int((Val(ma.mh.CadData(PickedCadRow, 3)) - iW) * ma.mh.scaleFactor)
+                    ipg.Y = Int((iH - Val(ma.mh.CadData(PickedCadRow, 4))) * ma.mh.scaleFactor)
                     ipg = main_bord.PointToScreen(ipg)
                 ElseIf ma.mh.WorkStyle = 21 Or ma.mh.WorkStyle = 22 Or ma.mh.WorkStyle = 31 Then
                     ipe.X = (ma.mh.TakakuX(1) - iW) * ma.mh.scaleFactor
@@ -536,11 +536,11 @@ Partial Public Class maincad
 
                 Return
             Case Keys.Escape
-                ' Escape calls tgw only while ToolStrip戻る is enabled.
+                ' Escape calls UndoLastStep only while ToolStrip戻る is enabled.
                 If ToolStrip戻る.Enabled = False Then
                     Return
                 End If
-                tgw()
+                UndoLastStep()
                 Return
             Case Keys.F1
                 ' F1 to F7 choose the snap mode only while Panel入力状態 is enabled, and return
@@ -600,9 +600,9 @@ Partial Public Class maincad
         GamenSaihyoji()
         IdouKT = False
 
-        ' tox and tpe run after the redraw, with ipe and ptStart already moved.
+        ' DrawTakakuPolyline and tpe run after the redraw, with ipe and ptStart already moved.
         If ma.mh.WorkStyle = 21 Or ma.mh.WorkStyle = 22 Or ma.mh.WorkStyle = 31 Then
-            tox()
+            DrawTakakuPolyline()
         ElseIf ma.mh.WorkStyle = 7 Then
             If ma.mh.Sankaku = 1 Then
                 tpe()

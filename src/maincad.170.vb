@@ -89,7 +89,7 @@ Partial Public Class maincad
 
         ' True while loading. It is reset at 747 and in kaisu1, so every path after this point
         ' clears it.
-        iix = True
+        AutoCalcRunning = True
 
         ' Komoku(0..11) come from f(20..31).
         For L = 0 To 11
@@ -817,7 +817,7 @@ Partial Public Class maincad
 
         Panel設計概要.Visible = True
 
-        iix = False
+        AutoCalcRunning = False
 
         System.Windows.Forms.Cursor.Current = Cursors.Default
         mh.HozonCHK = False
@@ -882,7 +882,7 @@ kaisu1:
                             MessageBoxIcon.Exclamation)
         End If
 
-        iix = False
+        AutoCalcRunning = False
         ioj = True
         mh.FileNew()
         ioj = False

@@ -74,19 +74,19 @@ Partial Public Class maincad
     ''' menu.
     ''' </summary>
     Private Sub 読込履歴追加保存()
-        tlx()
-        tnq()
-        tii()
+        PushRirekiNameToTop()
+        SaveYomikomiRirekiFile()
+        BuildYomikomiRirekiMenu()
     End Sub
 #Region "保存処理thebgin-@THE END"
 #Region "設計概要書の内容を保存処理 @the bgin"
     ''' <summary>
-    ''' Writes the project to the file FileName in the folder iqk names (2: the fallback folder
+    ''' Writes the project to the file FileName in the folder SaveFolderKind names (2: the fallback folder
     ''' TaihiDRIVE, any other value: the data folder DATADRIVE). With no folder or no name yet, the
-    ''' name is asked for; the autosave timer (iok True) asks nothing and writes nothing then.
+    ''' name is asked for; the autosave timer (AutoSaveRunning True) asks nothing and writes nothing then.
     ''' The file is the two Object(36000) arrays wData and wXY written with FilePut, in the slots
     ''' tgy reads (wData(0) is the tag ml.ooi, wData(1) the version read from its 4th character
-    ''' on), plus the slots only tgx reads: MensekiData at wXY(21000..22019), each part of the
+    ''' on), plus the slots only LoadProjectFile reads: MensekiData at wXY(21000..22019), each part of the
     ''' fields tgy keeps ml.nko-joined at wXY(23000..23107), KakuSunpo(2, 0..1) at wXY(23110..23111)
     ''' (tgy's slots for them hold two counts), and the flags tgy reads as ml.mxc or
     ''' ml.kjj as Booleans at wXY(23200..23211). Once written, the save flags are set as the loaders set them.
@@ -97,13 +97,13 @@ Partial Public Class maincad
         Dim wFile As String
         Dim i, j As Integer
 
-        If iqk = 2 Then
+        If SaveFolderKind = 2 Then
             wFolder = TaihiDRIVE
         Else
             wFolder = DATADRIVE
         End If
         If wFolder = "" Or FileName = "" Then
-            If iok = True Then Exit Sub
+            If AutoSaveRunning = True Then Exit Sub
             If 保存ファイル名選択() = False Then Exit Sub
             wFolder = DATADRIVE
         End If
@@ -196,7 +196,7 @@ Partial Public Class maincad
         Next i
         wData(70) = If(Tekkin9Chk, ml.mxc, ml.kjj)
         ' Slots 71 and 72 are also tgy's KakuSunpo(2, 0) and (2, 1); the counts are kept there and
-        ' those two sizes go to their own slots for tgx.
+        ' those two sizes go to their own slots for LoadProjectFile.
         wData(71) = TakakuYukaCount
         wData(72) = Kaku3Count
         wXY(23110) = KakuSunpo(2, 0)
@@ -316,7 +316,7 @@ Partial Public Class maincad
                 wXY(35700 + i * 10 + j) = KyokaiData(i, j)
             Next j
         Next i
-        ' The same flags as Booleans, for tgx.
+        ' The same flags as Booleans, for LoadProjectFile.
         wXY(23200) = TutinuriKABEChk
         wXY(23201) = NSUJIKAICHK
         wXY(23202) = TantyuKeisanCHK
@@ -392,11 +392,11 @@ Partial Public Class maincad
 
     ''' <summary>
     ''' Loads a project file written by savefileALL. FileChk picks the file as in tgy: 110 the first
-    ''' ListBox1 item, 111 RirekiName, any other value iqh or the open dialog's file. A file whose
+    ''' ListBox1 item, 111 RirekiName, any other value LoadFileNameOverride or the open dialog's file. A file whose
     ''' wData(0) is not ml.ooi is refused with ErrorMessage08, and any error while reading starts a
     ''' new project, as in tgy.
     ''' </summary>
-    Private Sub tgx()
+    Private Sub LoadProjectFile()
         Dim wData(36000), wXY(36000) As Object
         Dim wFile As String
         Dim i, j As Integer
@@ -408,8 +408,8 @@ Partial Public Class maincad
             wFile = ListBox1.Items(0).ToString
         ElseIf FileChk = 111 Then
             wFile = RirekiName
-        ElseIf iqh <> "" Then
-            wFile = iqh
+        ElseIf LoadFileNameOverride <> "" Then
+            wFile = LoadFileNameOverride
         Else
             wFile = OpenFileDialog1.FileName
         End If
@@ -435,7 +435,7 @@ Partial Public Class maincad
         GroupBox49.Visible = False
         Group壁率比面積.Visible = False
         Panel設計概要.Visible = False
-        iix = True
+        AutoCalcRunning = True
 
         Komoku(10) = wData(8)
         Komoku(11) = wData(9)
@@ -725,7 +725,7 @@ Partial Public Class maincad
         End Select
 
         Panel設計概要.Visible = True
-        iix = False
+        AutoCalcRunning = False
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         保存フラグ設定()
         GaiyoSetteiCHK = False
@@ -738,7 +738,7 @@ ERRR_EXIT:
         If SaisyoYomiChk = False Then
             MessageBox.Show(ml.ErrorMessage09, ml.msg01, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
-        iix = False
+        AutoCalcRunning = False
         ioj = True
         Call FileNew()
         ioj = False
@@ -1039,7 +1039,7 @@ ERRR_EXIT:
             ' Same extension tests as above. Any other extension has already left through
             ' Label_END.
             If (LCase(Strings.Right(OpenFileDialog1.FileName, 4)) = ml.nou) Then
-                tgx()
+                LoadProjectFile()
             ElseIf (LCase(Strings.Right(OpenFileDialog1.FileName, 4)) = ml.npa) Then
                 tgy()
             ElseIf (LCase(Strings.Right(OpenFileDialog1.FileName, 3)) = ml.npb) Then
@@ -1094,7 +1094,7 @@ ERRR_EXIT:
             End If
 
             '***************************************************************
-            teo()
+            DrawTokusyuKabeTable()
             読込履歴追加保存()
 
             '**************設計概要書ForGROT　OPEN　処理
@@ -1252,7 +1252,7 @@ Label_CLOSE:
             Loop
 
             '************************
-            Call thi()
+            Call ReadDxfFile()
             ' JikuHyoji 1 or 2 is handed to JIKUHYOJIGENGO. Any other value switches to back-data
             ' display and re-enables the edit, view and print menus.
             If JikuHyoji = 1 Or JikuHyoji = 2 Then
@@ -1349,7 +1349,7 @@ Label_END:
     ''' print menus, as the back-data branch does for the plan.
     ''' </summary>
     Private Sub JIKUHYOJIGENGO()
-        tcs()
+        RedrawRitumenView()
         編集ToolStripMenuItem.Enabled = True
         通り芯編集ToolStripMenuItem.Enabled = True
         表示ToolStripMenuItem.Enabled = True
@@ -1437,7 +1437,7 @@ Label_END:
 #End Region
 #Region "ファイルメニューの入口"
     ''' <summary>
-    ''' 新規作成 (menu and toolbar): the changed-data prompt of the open paths, then tmk, which
+    ''' 新規作成 (menu and toolbar): the changed-data prompt of the open paths, then ConfirmNewProjectOrDxfClear, which
     ''' asks once more and starts a new project (in drawing mode it clears the imported frame
     ''' drawing instead).
     ''' </summary>
@@ -1448,7 +1448,7 @@ Label_END:
             End If
         End If
         ListBox8.Visible = False
-        tmk()
+        ConfirmNewProjectOrDxfClear()
         HozonTime = 0
     End Sub
 
@@ -1478,7 +1478,7 @@ Label_END:
         Else
             Timer2.Enabled = False
         End If
-        iok = False
+        AutoSaveRunning = False
     End Sub
 
     ''' <summary>
@@ -1493,7 +1493,7 @@ Label_END:
         Else
             Timer2.Enabled = False
         End If
-        iok = False
+        AutoSaveRunning = False
         HozonTime = 0
         Panel設計概要.Select()
     End Sub
@@ -1505,7 +1505,7 @@ Label_END:
     Private Sub 名前を付けて保存ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 名前を付けて保存ToolStripMenuItem.Click
         Timer2.Enabled = False
         If 保存ファイル名選択() = True Then
-            iqk = 1
+            SaveFolderKind = 1
             savefileALL()
         End If
         If JidoHozonChk = True Then
@@ -1513,7 +1513,7 @@ Label_END:
         Else
             Timer2.Enabled = False
         End If
-        iok = False
+        AutoSaveRunning = False
         HozonTime = 0
         Panel設計概要.Select()
     End Sub
@@ -1643,9 +1643,9 @@ Label_END:
 #Region "ＤＸＦ出力"
     ''' <summary>
     ''' ＤＸＦ出力全階 / 当階: writes the check sheet of every storey, or of the storey shown (Kaisu),
-    ''' to a DXF file named through the save dialog. Each storey is the wall balance sheet (tkk,
-    ''' which ends with tkl) followed by the eccentricity section (tki), one below the other; the
-    ''' section writers put their entities on iqa, which DxfFileNo follows (tkq, tkr, tks).
+    ''' to a DXF file named through the save dialog. Each storey is the wall balance sheet (WriteDxfKabeBalanceX,
+    ''' which ends with WriteDxfKabeBalanceY) followed by the eccentricity section (WriteDxfHensinSection), one below the other; the
+    ''' section writers put their entities on iqa, which DxfFileNo follows (DxfSheetMojiStart, DxfSheetMojiEnd, DxfSheetDivider).
     ''' </summary>
     Private Sub ＤＸＦ出力ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ＤＸＦ出力全階ToolStripMenuItem.Click, ＤＸＦ出力当階ToolStripMenuItem.Click
         Dim wName As String
@@ -1680,21 +1680,21 @@ Label_END:
         PrintLine(iqa, "SECTION")
         PrintLine(iqa, "2")
         PrintLine(iqa, "ENTITIES")
-        ikv = 0
-        ikw = 0
-        ilc = 200
-        ild = 1
-        ile = 100
-        ilf = 300
-        ilg = 300
+        DxfSheetLeft = 0
+        DxfSheetY = 0
+        DxfMojiHeight = 200
+        DxfSheetScale = 1
+        DxfRuleGap = 100
+        DxfBandDrop = 300
+        DxfListLineStep = 300
         Try
             For kai = kaiFrom To kaiTo
-                ilt = kai
-                ikx = ikw
-                tkk()
-                ikw = ikw - 300
-                tki()
-                ikw = ikw - 1000
+                CheckSheetKai = kai
+                DxfTableTop = DxfSheetY
+                WriteDxfKabeBalanceX()
+                DxfSheetY = DxfSheetY - 300
+                WriteDxfHensinSection()
+                DxfSheetY = DxfSheetY - 1000
             Next
             PrintLine(iqa, "0")
             PrintLine(iqa, "ENDSEC")
@@ -1708,14 +1708,14 @@ Label_END:
 #End Region
 
     ''' <summary>
-    ''' 接合金物再計算: runs the joint calculation again (tok, tmq for two storeys, tpc) as the joint
+    ''' 接合金物再計算: runs the joint calculation again (CheckToorisinCovered, BuildSeinoYukaRows for two storeys, CalcSeinoHituyoKabeRyo) as the joint
     ''' view's entry runs it (ToolStrip概要_Click, case 19), and redraws the plan.
     ''' </summary>
     Private Sub 接合金物再計算ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 接合金物再計算ToolStripMenuItem.Click
         mh.TairyokuKabekaisu = mh.Kaisu
-        Call tok()
-        If mh.Kaidate = 1 Then Call tmq()
-        Call tpc()
+        Call CheckToorisinCovered()
+        If mh.Kaidate = 1 Then Call BuildSeinoYukaRows()
+        Call CalcSeinoHituyoKabeRyo()
         Call GamenSaihyoji()
     End Sub
 End Class

@@ -11,7 +11,7 @@ Partial Public Class maincad
     ''' reading, the coordinates are moved to an origin, the extents are stored and inserts with
     ''' long labels are removed.
     ''' </summary>
-    Private Sub thi()
+    Private Sub ReadDxfFile()
         '   2011/02/27  DxfWidthX,Yの追加
         '   2011/02/28  DxfHeightX,Yの追加
 

@@ -3,19 +3,19 @@ Option Explicit On
 Imports VB = Microsoft.VisualBasic
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
-    Private ikw As Single
-    Private ikv As Single
-    Private ilt As Integer
-    Private ilc As Integer
-    Private ilg As Single
+    Private DxfSheetY As Single
+    Private DxfSheetLeft As Single
+    Private CheckSheetKai As Integer
+    Private DxfMojiHeight As Integer
+    Private DxfListLineStep As Single
 
     ''' <summary>
-    ''' Draws the wall balance sheet for storey ilt (1 to 3) into the file open on iqa. It starts at
-    ''' x origin ikv and moves the y cursor ikw downward, leaving ikw at the bottom of the sheet.
+    ''' Draws the wall balance sheet for storey CheckSheetKai (1 to 3) into the file open on iqa. It starts at
+    ''' x origin DxfSheetLeft and moves the y cursor DxfSheetY downward, leaving DxfSheetY at the bottom of the sheet.
     ''' The left half uses area column 3, X index 1 and the UX wall list. The right half uses area
     ''' column 2, X index 0 and the DX wall list.
     ''' </summary>
-    Private Sub tkk()
+    Private Sub WriteDxfKabeBalanceX()
         ' Index 0 holds the left-side area (column 3) and index 1 the right-side area (column 2).
         ' Both are reused from row to row, so each row sets the values it prints.
         Dim menseki(1) As Object
@@ -103,275 +103,275 @@ Partial Public Class maincad
         ' column 3 pairs with X index 1, column 2 with X index 0, column 0 with Y index 0, and
         ' column 1 with Y index 1. Because the ratio becomes 0, the both-sides-at-least-1 test
         ' below gives okq for that direction.
-        If ma.mh.MaxTakakuMenseki(ilt, 3) = 0 Then
-            ma.mh.HituyoKabe1P4X(ilt, 1) = 0
-            ma.mh.JusokuRituX(ilt, 1) = 0
+        If ma.mh.MaxTakakuMenseki(CheckSheetKai, 3) = 0 Then
+            ma.mh.HituyoKabe1P4X(CheckSheetKai, 1) = 0
+            ma.mh.JusokuRituX(CheckSheetKai, 1) = 0
         End If
-        If ma.mh.MaxTakakuMenseki(ilt, 2) = 0 Then
-            ma.mh.HituyoKabe1P4X(ilt, 0) = 0
-            ma.mh.JusokuRituX(ilt, 0) = 0
+        If ma.mh.MaxTakakuMenseki(CheckSheetKai, 2) = 0 Then
+            ma.mh.HituyoKabe1P4X(CheckSheetKai, 0) = 0
+            ma.mh.JusokuRituX(CheckSheetKai, 0) = 0
         End If
-        If ma.mh.MaxTakakuMenseki(ilt, 0) = 0 Then
-            ma.mh.HituyoKabe1P4Y(ilt, 0) = 0
-            ma.mh.JusokuRituY(ilt, 0) = 0
+        If ma.mh.MaxTakakuMenseki(CheckSheetKai, 0) = 0 Then
+            ma.mh.HituyoKabe1P4Y(CheckSheetKai, 0) = 0
+            ma.mh.JusokuRituY(CheckSheetKai, 0) = 0
         End If
-        If ma.mh.MaxTakakuMenseki(ilt, 1) = 0 Then
-            ma.mh.HituyoKabe1P4Y(ilt, 1) = 0
-            ma.mh.JusokuRituY(ilt, 1) = 0
+        If ma.mh.MaxTakakuMenseki(CheckSheetKai, 1) = 0 Then
+            ma.mh.HituyoKabe1P4Y(CheckSheetKai, 1) = 0
+            ma.mh.JusokuRituY(CheckSheetKai, 1) = 0
         End If
         ' okp is given only when both Y sides reach a ratio of 1 or more. Any side below 1,
         ' including a side zeroed above, gives okq. VB And evaluates both operands here.
-        If ma.mh.JusokuRituY(ilt, 0) >= 1 And ma.mh.JusokuRituY(ilt, 1) >= 1 Then
-            ma.mh.JusokuKabeHantei(ilt, 0) = ma.ml.okp
+        If ma.mh.JusokuRituY(CheckSheetKai, 0) >= 1 And ma.mh.JusokuRituY(CheckSheetKai, 1) >= 1 Then
+            ma.mh.JusokuKabeHantei(CheckSheetKai, 0) = ma.ml.okp
         Else
-            ma.mh.JusokuKabeHantei(ilt, 0) = ma.ml.okq
+            ma.mh.JusokuKabeHantei(CheckSheetKai, 0) = ma.ml.okq
         End If
         ' The balance ratio is the smaller ratio divided by the larger, so it lies between 0 and 1
         ' when both ratios are non-negative.
-        If ma.mh.JusokuRituY(ilt, 0) <= ma.mh.JusokuRituY(ilt, 1) Then
+        If ma.mh.JusokuRituY(CheckSheetKai, 0) <= ma.mh.JusokuRituY(CheckSheetKai, 1) Then
             ' If the larger ratio is 0 or less, the ratio is set to 0 instead of dividing by it.
-            If ma.mh.JusokuRituY(ilt, 1) <= 0 Then
-                ma.mh.JusokuKabeRitu(ilt, 0) = 0
+            If ma.mh.JusokuRituY(CheckSheetKai, 1) <= 0 Then
+                ma.mh.JusokuKabeRitu(CheckSheetKai, 0) = 0
             Else
                 ' Fix truncates to two decimals rather than rounding. For example, 0.9 / 1.4 =
                 ' 0.6428... gives 0.64, and 0.499 / 1.0 gives 0.49, not 0.50. This matters for the
                 ' 0.5 test at the bottom of the sheet.
-                ma.mh.JusokuKabeRitu(ilt, 0) = VB.Fix((ma.mh.JusokuRituY(ilt, 0) / ma.mh.JusokuRituY(ilt, 1)) * 100) / 100
+                ma.mh.JusokuKabeRitu(CheckSheetKai, 0) = VB.Fix((ma.mh.JusokuRituY(CheckSheetKai, 0) / ma.mh.JusokuRituY(CheckSheetKai, 1)) * 100) / 100
             End If
-        ElseIf ma.mh.JusokuRituY(ilt, 0) > ma.mh.JusokuRituY(ilt, 1) Then
-            If ma.mh.JusokuRituY(ilt, 0) <= 0 Then
-                ma.mh.JusokuKabeRitu(ilt, 0) = 0
+        ElseIf ma.mh.JusokuRituY(CheckSheetKai, 0) > ma.mh.JusokuRituY(CheckSheetKai, 1) Then
+            If ma.mh.JusokuRituY(CheckSheetKai, 0) <= 0 Then
+                ma.mh.JusokuKabeRitu(CheckSheetKai, 0) = 0
             Else
-                ma.mh.JusokuKabeRitu(ilt, 0) = VB.Fix((ma.mh.JusokuRituY(ilt, 1) / ma.mh.JusokuRituY(ilt, 0)) * 100) / 100
+                ma.mh.JusokuKabeRitu(CheckSheetKai, 0) = VB.Fix((ma.mh.JusokuRituY(CheckSheetKai, 1) / ma.mh.JusokuRituY(CheckSheetKai, 0)) * 100) / 100
             End If
         End If
         ' The same verdict and balance ratio are computed for the X direction and stored at index
         ' 1. Of the two directions, this method prints only the X values.
-        If ma.mh.JusokuRituX(ilt, 0) >= 1 And ma.mh.JusokuRituX(ilt, 1) >= 1 Then
-            ma.mh.JusokuKabeHantei(ilt, 1) = ma.ml.okp
+        If ma.mh.JusokuRituX(CheckSheetKai, 0) >= 1 And ma.mh.JusokuRituX(CheckSheetKai, 1) >= 1 Then
+            ma.mh.JusokuKabeHantei(CheckSheetKai, 1) = ma.ml.okp
         Else
-            ma.mh.JusokuKabeHantei(ilt, 1) = ma.ml.okq
+            ma.mh.JusokuKabeHantei(CheckSheetKai, 1) = ma.ml.okq
         End If
-        If ma.mh.JusokuRituX(ilt, 0) <= ma.mh.JusokuRituX(ilt, 1) Then
-            If ma.mh.JusokuRituX(ilt, 1) <= 0 Then
-                ma.mh.JusokuKabeRitu(ilt, 1) = 0
+        If ma.mh.JusokuRituX(CheckSheetKai, 0) <= ma.mh.JusokuRituX(CheckSheetKai, 1) Then
+            If ma.mh.JusokuRituX(CheckSheetKai, 1) <= 0 Then
+                ma.mh.JusokuKabeRitu(CheckSheetKai, 1) = 0
             Else
-                ma.mh.JusokuKabeRitu(ilt, 1) = VB.Fix((ma.mh.JusokuRituX(ilt, 0) / ma.mh.JusokuRituX(ilt, 1)) * 100) / 100
+                ma.mh.JusokuKabeRitu(CheckSheetKai, 1) = VB.Fix((ma.mh.JusokuRituX(CheckSheetKai, 0) / ma.mh.JusokuRituX(CheckSheetKai, 1)) * 100) / 100
             End If
-        ElseIf ma.mh.JusokuRituX(ilt, 0) > ma.mh.JusokuRituX(ilt, 1) Then
-            If ma.mh.JusokuRituX(ilt, 0) <= 0 Then
-                ma.mh.JusokuKabeRitu(ilt, 1) = 0
+        ElseIf ma.mh.JusokuRituX(CheckSheetKai, 0) > ma.mh.JusokuRituX(CheckSheetKai, 1) Then
+            If ma.mh.JusokuRituX(CheckSheetKai, 0) <= 0 Then
+                ma.mh.JusokuKabeRitu(CheckSheetKai, 1) = 0
             Else
-                ma.mh.JusokuKabeRitu(ilt, 1) = VB.Fix((ma.mh.JusokuRituX(ilt, 1) / ma.mh.JusokuRituX(ilt, 0)) * 100) / 100
+                ma.mh.JusokuKabeRitu(CheckSheetKai, 1) = VB.Fix((ma.mh.JusokuRituX(CheckSheetKai, 1) / ma.mh.JusokuRituX(CheckSheetKai, 0)) * 100) / 100
             End If
         End If
         ' Only storeys 1 and 2 set a title, so storey 3 writes its title record with the empty
         ' outText set at declaration.
-        If ilt = 1 Then
+        If CheckSheetKai = 1 Then
             outText = ma.ml.okr
         End If
-        If ilt = 2 Then
+        If CheckSheetKai = 2 Then
             outText = ma.ml.oks
         End If
-        tkq()
-        ' Every text item is written as the same fixed record: tkq; ma.ml.oif and x; ma.ml.oig and
-        ' y; ma.ml.oih and text height; ma.ml.oii and the string; then tkr. Keep this pair order
+        DxfSheetMojiStart()
+        ' Every text item is written as the same fixed record: DxfSheetMojiStart; ma.ml.oif and x; ma.ml.oig and
+        ' y; ma.ml.oih and text height; ma.ml.oii and the string; then DxfSheetMojiEnd. Keep this pair order
         ' in every copy.
         PrintLine(iqa, ma.ml.oif)
         If ma.mh.DxfCADType = 1 Then
             ' With DxfCADType 1 the title starts at a fixed x offset of 7600. Otherwise it is
-            ' centred on an 18000-wide sheet, assuming a title width of 2800 * ild.
-            PrintLine(iqa, ikv + 7600.0)
+            ' centred on an 18000-wide sheet, assuming a title width of 2800 * DxfSheetScale.
+            PrintLine(iqa, DxfSheetLeft + 7600.0)
         Else
-            PrintLine(iqa, ikv + ((18000 - (2800 * ild)) / 2))
+            PrintLine(iqa, DxfSheetLeft + ((18000 - (2800 * DxfSheetScale)) / 2))
         End If
         PrintLine(iqa, ma.ml.oig)
         ' The title sits 400 below the incoming cursor, and the cursor itself moves only
         ' afterwards.
-        PrintLine(iqa, ikw - 400)
+        PrintLine(iqa, DxfSheetY - 400)
         PrintLine(iqa, ma.ml.oih)
         PrintLine(iqa, ma.ml.nfg)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        ' ikx records the y of the first rule under the title. tks runs after each cursor move, so
-        ' it sees the updated ikw.
-        ikw = ikw - 600
-        ikx = ikw
-        tks()
-        ikw = ikw - ile
+        DxfSheetMojiEnd()
+        ' DxfTableTop records the y of the first rule under the title. DxfSheetDivider runs after each cursor move, so
+        ' it sees the updated DxfSheetY.
+        DxfSheetY = DxfSheetY - 600
+        DxfTableTop = DxfSheetY
+        DxfSheetDivider()
+        DxfSheetY = DxfSheetY - DxfRuleGap
         outText = ma.ml.okt
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
         If ma.mh.DxfCADType = 1 Then
-            ' This centres the string across the 18000 width using ilc per character, times ild
-            ' unless DxfCADType is 1. For example, 10 characters at ilc 200 with type 1 give a
-            ' width of 2000 and an x of ikv + 8000.
-            PrintLine(iqa, ikv + ((18000 - (Len(outText) * ilc)) / 2))
+            ' This centres the string across the 18000 width using DxfMojiHeight per character, times DxfSheetScale
+            ' unless DxfCADType is 1. For example, 10 characters at DxfMojiHeight 200 with type 1 give a
+            ' width of 2000 and an x of DxfSheetLeft + 8000.
+            PrintLine(iqa, DxfSheetLeft + ((18000 - (Len(outText) * DxfMojiHeight)) / 2))
         Else
-            PrintLine(iqa, ikv + ((18000 - (Len(outText) * ilc * ild)) / 2))
+            PrintLine(iqa, DxfSheetLeft + ((18000 - (Len(outText) * DxfMojiHeight * DxfSheetScale)) / 2))
         End If
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        ' Each heading band ends the same way: ikw drops by ilf, tks runs, then ikw drops by ile
+        DxfSheetMojiEnd()
+        ' Each heading band ends the same way: DxfSheetY drops by DxfBandDrop, DxfSheetDivider runs, then DxfSheetY drops by DxfRuleGap
         ' before the next text.
-        ikw = ikw - ilf
-        ' iky is the top end of the vertical divider drawn near the end of the sheet. It is
+        DxfSheetY = DxfSheetY - DxfBandDrop
+        ' DxfDividerTop is the top end of the vertical divider drawn near the end of the sheet. It is
         ' overwritten at the next heading.
-        iky = ikw
-        tks()
-        ikw = ikw - ile
+        DxfDividerTop = DxfSheetY
+        DxfSheetDivider()
+        DxfSheetY = DxfSheetY - DxfRuleGap
         outText = ma.ml.ksb
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
         If ma.mh.DxfCADType = 1 Then
-            PrintLine(iqa, ikv + ((18000 - (Len(outText) * ilc)) / 2))
+            PrintLine(iqa, DxfSheetLeft + ((18000 - (Len(outText) * DxfMojiHeight)) / 2))
         Else
-            PrintLine(iqa, ikv + ((18000 - (Len(outText) * ilc * ild)) / 2))
+            PrintLine(iqa, DxfSheetLeft + ((18000 - (Len(outText) * DxfMojiHeight * DxfSheetScale)) / 2))
         End If
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        ikw = ikw - ilf
-        ' This later value of iky, below the second heading, is the one the divider starts from.
-        iky = ikw
-        tks()
-        ikw = ikw - ile
-        tkq()
+        DxfSheetMojiEnd()
+        DxfSheetY = DxfSheetY - DxfBandDrop
+        ' This later value of DxfDividerTop, below the second heading, is the one the divider starts from.
+        DxfDividerTop = DxfSheetY
+        DxfSheetDivider()
+        DxfSheetY = DxfSheetY - DxfRuleGap
+        DxfSheetMojiStart()
         outText = ma.ml.kjf
         PrintLine(iqa, ma.ml.oif)
         If ma.mh.DxfCADType = 1 Then
             ' Only half of one character width is subtracted here, so a single-character label is
             ' centred on x = 4500, the middle of the left half. 13500 is the middle of the right
             ' half.
-            PrintLine(iqa, ikv + 4500 - (ilc / 2))
+            PrintLine(iqa, DxfSheetLeft + 4500 - (DxfMojiHeight / 2))
         Else
-            PrintLine(iqa, ikv + 4500 - ((ilc * ild) / 2))
+            PrintLine(iqa, DxfSheetLeft + 4500 - ((DxfMojiHeight * DxfSheetScale) / 2))
         End If
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        tkq()
+        DxfSheetMojiEnd()
+        DxfSheetMojiStart()
         outText = ma.ml.kjg
         PrintLine(iqa, ma.ml.oif)
         If ma.mh.DxfCADType = 1 Then
-            PrintLine(iqa, ikv + 13500 - (ilc / 2))
+            PrintLine(iqa, DxfSheetLeft + 13500 - (DxfMojiHeight / 2))
         Else
-            PrintLine(iqa, ikv + 13500 - ((ilc * ild) / 2))
+            PrintLine(iqa, DxfSheetLeft + 13500 - ((DxfMojiHeight * DxfSheetScale) / 2))
         End If
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        ikw = ikw - ilf
-        tks()
-        ikw = ikw - ile
+        DxfSheetMojiEnd()
+        DxfSheetY = DxfSheetY - DxfBandDrop
+        DxfSheetDivider()
+        DxfSheetY = DxfSheetY - DxfRuleGap
         outText = ma.ml.ojc
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
         ' Each right-half item sits 9000 to the right of its left-half twin, and the row labels at
-        ' 500 and 9600 sit 9100 apart. The divider at ikv + 9100 separates the two halves.
-        PrintLine(iqa, ikv + 500)
+        ' 500 and 9600 sit 9100 apart. The divider at DxfSheetLeft + 9100 separates the two halves.
+        PrintLine(iqa, DxfSheetLeft + 500)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        tkq()
+        DxfSheetMojiEnd()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 9600)
+        PrintLine(iqa, DxfSheetLeft + 9600)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
+        DxfSheetMojiEnd()
         outText = ma.ml.lyc
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 2600)
+        PrintLine(iqa, DxfSheetLeft + 2600)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        tkq()
+        DxfSheetMojiEnd()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 11600)
+        PrintLine(iqa, DxfSheetLeft + 11600)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
+        DxfSheetMojiEnd()
         outText = ma.ml.ojd
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 4500)
+        PrintLine(iqa, DxfSheetLeft + 4500)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        tkq()
+        DxfSheetMojiEnd()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 13500)
+        PrintLine(iqa, DxfSheetLeft + 13500)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
+        DxfSheetMojiEnd()
         outText = ma.ml.oje
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 6100)
+        PrintLine(iqa, DxfSheetLeft + 6100)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        tkq()
+        DxfSheetMojiEnd()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 15100)
+        PrintLine(iqa, DxfSheetLeft + 15100)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        ikw = ikw - ilf
-        tks()
-        ikw = ikw - ile
-        If ilt = 1 Then
+        DxfSheetMojiEnd()
+        DxfSheetY = DxfSheetY - DxfBandDrop
+        DxfSheetDivider()
+        DxfSheetY = DxfSheetY - DxfRuleGap
+        If CheckSheetKai = 1 Then
             ' On each side, exactly one of rows 1 and 2 shows the area: row 1 when KaiMenseki(0,
             ' column) is not positive, row 2 when it is positive. When both sides are positive,
             ' row 1 is skipped whole and takes no row step. When only the left side is positive,
@@ -385,303 +385,303 @@ Partial Public Class maincad
             ' deducts only its Koya area. The Koya row further down shows the sum of exactly these
             ' deductions.
             menseki(0) = VB.Fix(((ma.mh.MaxTakakuMenseki(1, 3) - ma.mh.JusikuKoyaMenseki(1, 3) - ma.mh.JusikuKoyaMensekiTA1(2, 3) - ma.mh.JusikuKoyaMensekiTA1(3, 3)) * 100) + 0.5) / 100
-        ElseIf ilt = 2 Then
+        ElseIf CheckSheetKai = 2 Then
             If ma.mh.JusikuKaiMenseki2(0, 3) > 0 And ma.mh.JusikuKaiMenseki2(0, 2) > 0 Then GoTo Row2
             menseki(1) = VB.Fix(((ma.mh.MaxTakakuMenseki(2, 2) - ma.mh.JusikuKoyaMenseki(2, 2) - ma.mh.JusikuKoyaMensekiTA2(3, 2)) * 100) + 0.5) / 100
             If ma.mh.JusikuKaiMenseki2(0, 3) > 0 Then GoTo RightRow1
             menseki(0) = VB.Fix(((ma.mh.MaxTakakuMenseki(2, 3) - ma.mh.JusikuKoyaMenseki(2, 3) - ma.mh.JusikuKoyaMensekiTA2(3, 3)) * 100) + 0.5) / 100
-        ElseIf ilt = 3 Then
+        ElseIf CheckSheetKai = 3 Then
             menseki(0) = VB.Fix(((ma.mh.MaxTakakuMenseki(3, 3) - ma.mh.JusikuKoyaMenseki(3, 3)) * 100) + 0.5) / 100
             menseki(1) = VB.Fix(((ma.mh.MaxTakakuMenseki(3, 2) - ma.mh.JusikuKoyaMenseki(3, 2)) * 100) + 0.5) / 100
         End If
-        If ilt = 1 Then
+        If CheckSheetKai = 1 Then
             outText = ma.ml.ojf
-        ElseIf ilt = 2 Then
+        ElseIf CheckSheetKai = 2 Then
             outText = ma.ml.ojg
-        ElseIf ilt = 3 Then
+        ElseIf CheckSheetKai = 3 Then
             outText = ma.ml.ojh
         End If
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 500)
+        PrintLine(iqa, DxfSheetLeft + 500)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
+        DxfSheetMojiEnd()
         outText = Format(menseki(0), ma.ml.kfa)
         ' Values are right-aligned by padding with leading spaces to a fixed character count: 6
         ' for areas and factors, 7 for products and lengths. A longer string is written as it is,
         ' not cut.
         If Len(outText) < 6 Then outText = Space(6 - Len(outText)) & outText
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 2300)
+        PrintLine(iqa, DxfSheetLeft + 2300)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        If ilt = 1 Then
+        DxfSheetMojiEnd()
+        If CheckSheetKai = 1 Then
             ' Row 1 of storeys 1 and 2 uses SonotaJisinRyoku factor index 0, while storey 3 uses
             ' JisinRyoku instead.
             outText = Format(ma.mh.SonotaJisinRyoku(1, 0), ma.ml.kfa)
-        ElseIf ilt = 2 Then
+        ElseIf CheckSheetKai = 2 Then
             outText = Format(ma.mh.SonotaJisinRyoku(2, 0), ma.ml.kfa)
-        ElseIf ilt = 3 Then
-            outText = Format(ma.mh.JisinRyoku(ilt), ma.ml.kfa)
+        ElseIf CheckSheetKai = 3 Then
+            outText = Format(ma.mh.JisinRyoku(CheckSheetKai), ma.ml.kfa)
         End If
         If Len(outText) < 6 Then outText = Space(6 - Len(outText)) & outText
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 4300)
+        PrintLine(iqa, DxfSheetLeft + 4300)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        If ilt = 1 Then
+        DxfSheetMojiEnd()
+        If CheckSheetKai = 1 Then
             ' The product is factor times area, rounded half up to 2 decimals. For example, 0.33 *
             ' 25.46 = 8.4018 gives 8.40.
             outText = Format(VB.Fix((ma.mh.SonotaJisinRyoku(1, 0) * menseki(0) * 100) + 0.5) / 100, ma.ml.kfa)
-        ElseIf ilt = 2 Then
+        ElseIf CheckSheetKai = 2 Then
             outText = Format(VB.Fix((ma.mh.SonotaJisinRyoku(2, 0) * menseki(0) * 100) + 0.5) / 100, ma.ml.kfa)
-        ElseIf ilt = 3 Then
-            outText = Format(VB.Fix((ma.mh.JisinRyoku(ilt) * menseki(0) * 100) + 0.5) / 100, ma.ml.kfa)
+        ElseIf CheckSheetKai = 3 Then
+            outText = Format(VB.Fix((ma.mh.JisinRyoku(CheckSheetKai) * menseki(0) * 100) + 0.5) / 100, ma.ml.kfa)
         End If
         If Len(outText) < 7 Then outText = Space(7 - Len(outText)) & outText
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 6200)
+        PrintLine(iqa, DxfSheetLeft + 6200)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
+        DxfSheetMojiEnd()
 RightRow1:
-        If ilt = 1 Then
+        If CheckSheetKai = 1 Then
             If ma.mh.JusikuKaiMenseki1(0, 2) > 0 Then GoTo EndRow1
             outText = ma.ml.ojf
-        ElseIf ilt = 2 Then
+        ElseIf CheckSheetKai = 2 Then
             If ma.mh.JusikuKaiMenseki2(0, 2) > 0 Then GoTo EndRow1
             outText = ma.ml.ojg
-        ElseIf ilt = 3 Then
+        ElseIf CheckSheetKai = 3 Then
             outText = ma.ml.ojh
         End If
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 9600)
+        PrintLine(iqa, DxfSheetLeft + 9600)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
+        DxfSheetMojiEnd()
         outText = Format(menseki(1), ma.ml.kfa)
         If Len(outText) < 6 Then outText = Space(6 - Len(outText)) & outText
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 11300)
+        PrintLine(iqa, DxfSheetLeft + 11300)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        If ilt = 1 Then
+        DxfSheetMojiEnd()
+        If CheckSheetKai = 1 Then
             outText = Format(ma.mh.SonotaJisinRyoku(1, 0), ma.ml.kfa)
-        ElseIf ilt = 2 Then
+        ElseIf CheckSheetKai = 2 Then
             outText = Format(ma.mh.SonotaJisinRyoku(2, 0), ma.ml.kfa)
-        ElseIf ilt = 3 Then
-            outText = Format(ma.mh.JisinRyoku(ilt), ma.ml.kfa)
+        ElseIf CheckSheetKai = 3 Then
+            outText = Format(ma.mh.JisinRyoku(CheckSheetKai), ma.ml.kfa)
         End If
         If Len(outText) < 6 Then outText = Space(6 - Len(outText)) & outText
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 13300)
+        PrintLine(iqa, DxfSheetLeft + 13300)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        If ilt = 1 Then
+        DxfSheetMojiEnd()
+        If CheckSheetKai = 1 Then
             outText = Format(VB.Fix((ma.mh.SonotaJisinRyoku(1, 0) * menseki(1) * 100) + 0.5) / 100, ma.ml.kfa)
-        ElseIf ilt = 2 Then
+        ElseIf CheckSheetKai = 2 Then
             outText = Format(VB.Fix((ma.mh.SonotaJisinRyoku(2, 0) * menseki(1) * 100) + 0.5) / 100, ma.ml.kfa)
-        ElseIf ilt = 3 Then
-            outText = Format(VB.Fix((ma.mh.JisinRyoku(ilt) * menseki(1) * 100) + 0.5) / 100, ma.ml.kfa)
+        ElseIf CheckSheetKai = 3 Then
+            outText = Format(VB.Fix((ma.mh.JisinRyoku(CheckSheetKai) * menseki(1) * 100) + 0.5) / 100, ma.ml.kfa)
         End If
         If Len(outText) < 7 Then outText = Space(7 - Len(outText)) & outText
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 15200)
+        PrintLine(iqa, DxfSheetLeft + 15200)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
+        DxfSheetMojiEnd()
 EndRow1:
         ' One row step follows row 1. Storey 3 has only row 1 and goes straight to the Koya row.
-        ikw = ikw - ilg
-        If ilt = 3 Then GoTo KoyaRow
+        DxfSheetY = DxfSheetY - DxfListLineStep
+        If CheckSheetKai = 3 Then GoTo KoyaRow
 Row2:
         ' Row 2 is drawn only for storeys 1 and 2, and only on the sides where KaiMenseki(0,
         ' column) is positive. It uses the same area formula as row 1 with factor index 1.
-        If ilt = 1 Then
+        If CheckSheetKai = 1 Then
             If ma.mh.JusikuKaiMenseki1(0, 3) = 0 And ma.mh.JusikuKaiMenseki1(0, 2) = 0 Then GoTo Row3
             If ma.mh.JusikuKaiMenseki1(0, 3) = 0 Then GoTo RightRow2
             menseki(0) = VB.Fix(((ma.mh.MaxTakakuMenseki(1, 3) - ma.mh.JusikuKoyaMenseki(1, 3) - ma.mh.JusikuKoyaMensekiTA1(2, 3) - ma.mh.JusikuKoyaMensekiTA1(3, 3)) * 100) + 0.5) / 100
             menseki(1) = VB.Fix(((ma.mh.MaxTakakuMenseki(1, 2) - ma.mh.JusikuKoyaMenseki(1, 2) - ma.mh.JusikuKoyaMensekiTA1(2, 2) - ma.mh.JusikuKoyaMensekiTA1(3, 2)) * 100) + 0.5) / 100
-        ElseIf ilt = 2 Then
+        ElseIf CheckSheetKai = 2 Then
             If ma.mh.JusikuKaiMenseki2(0, 3) = 0 And ma.mh.JusikuKaiMenseki2(0, 2) = 0 Then GoTo Row3
             If ma.mh.JusikuKaiMenseki2(0, 3) = 0 Then GoTo RightRow2
             menseki(0) = VB.Fix(((ma.mh.MaxTakakuMenseki(2, 3) - ma.mh.JusikuKoyaMenseki(2, 3) - ma.mh.JusikuKoyaMensekiTA2(3, 3)) * 100) + 0.5) / 100
             menseki(1) = VB.Fix(((ma.mh.MaxTakakuMenseki(2, 2) - ma.mh.JusikuKoyaMenseki(2, 2) - ma.mh.JusikuKoyaMensekiTA2(3, 2)) * 100) + 0.5) / 100
         End If
-        If ilt = 1 Then
+        If CheckSheetKai = 1 Then
             outText = ma.ml.oji
-        ElseIf ilt = 2 Then
+        ElseIf CheckSheetKai = 2 Then
             outText = ma.ml.ojj
         End If
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 500)
+        PrintLine(iqa, DxfSheetLeft + 500)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
+        DxfSheetMojiEnd()
         outText = Format(menseki(0), ma.ml.kfa)
         If Len(outText) < 6 Then outText = Space(6 - Len(outText)) & outText
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 2300)
+        PrintLine(iqa, DxfSheetLeft + 2300)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        If ilt = 1 Then
+        DxfSheetMojiEnd()
+        If CheckSheetKai = 1 Then
             outText = Format(ma.mh.SonotaJisinRyoku(1, 1), ma.ml.kfa)
-        ElseIf ilt = 2 Then
+        ElseIf CheckSheetKai = 2 Then
             outText = Format(ma.mh.SonotaJisinRyoku(2, 1), ma.ml.kfa)
         End If
         If Len(outText) < 6 Then outText = Space(6 - Len(outText)) & outText
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 4300)
+        PrintLine(iqa, DxfSheetLeft + 4300)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        If ilt = 1 Then
+        DxfSheetMojiEnd()
+        If CheckSheetKai = 1 Then
             outText = Format(VB.Fix((ma.mh.SonotaJisinRyoku(1, 1) * menseki(0) * 100) + 0.5) / 100, ma.ml.kfa)
-        ElseIf ilt = 2 Then
+        ElseIf CheckSheetKai = 2 Then
             outText = Format(VB.Fix((ma.mh.SonotaJisinRyoku(2, 1) * menseki(0) * 100) + 0.5) / 100, ma.ml.kfa)
         End If
         If Len(outText) < 7 Then outText = Space(7 - Len(outText)) & outText
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 6200)
+        PrintLine(iqa, DxfSheetLeft + 6200)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
+        DxfSheetMojiEnd()
 RightRow2:
-        If ilt = 1 Then
+        If CheckSheetKai = 1 Then
             If ma.mh.JusikuKaiMenseki1(0, 2) = 0 Then GoTo EndRow2
             outText = ma.ml.oji
-        ElseIf ilt = 2 Then
+        ElseIf CheckSheetKai = 2 Then
             If ma.mh.JusikuKaiMenseki2(0, 2) = 0 Then GoTo EndRow2
             outText = ma.ml.ojj
         End If
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 9600)
+        PrintLine(iqa, DxfSheetLeft + 9600)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
+        DxfSheetMojiEnd()
         outText = Format(menseki(1), ma.ml.kfa)
         If Len(outText) < 6 Then outText = Space(6 - Len(outText)) & outText
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 11300)
+        PrintLine(iqa, DxfSheetLeft + 11300)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        If ilt = 1 Then
+        DxfSheetMojiEnd()
+        If CheckSheetKai = 1 Then
             outText = Format(ma.mh.SonotaJisinRyoku(1, 1), ma.ml.kfa)
-        ElseIf ilt = 2 Then
+        ElseIf CheckSheetKai = 2 Then
             outText = Format(ma.mh.SonotaJisinRyoku(2, 1), ma.ml.kfa)
         End If
         If Len(outText) < 6 Then outText = Space(6 - Len(outText)) & outText
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 13300)
+        PrintLine(iqa, DxfSheetLeft + 13300)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        If ilt = 1 Then
+        DxfSheetMojiEnd()
+        If CheckSheetKai = 1 Then
             outText = Format(VB.Fix((ma.mh.SonotaJisinRyoku(1, 1) * menseki(1) * 100) + 0.5) / 100, ma.ml.kfa)
-        ElseIf ilt = 2 Then
+        ElseIf CheckSheetKai = 2 Then
             outText = Format(VB.Fix((ma.mh.SonotaJisinRyoku(2, 1) * menseki(1) * 100) + 0.5) / 100, ma.ml.kfa)
         End If
         If Len(outText) < 7 Then outText = Space(7 - Len(outText)) & outText
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 15200)
+        PrintLine(iqa, DxfSheetLeft + 15200)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
+        DxfSheetMojiEnd()
 EndRow2:
         ' This step is reached only when row 2 was entered. The jump to Row3 skips it, so no blank
         ' line is left.
-        ikw = ikw - ilg
+        DxfSheetY = DxfSheetY - DxfListLineStep
 Row3:
         ' Row 3 is reached only for storey 1, because storey 3 has already jumped to the Koya row.
         ' It is keyed on row 1 of KaiMenseki1 and uses factor SonotaJisinRyoku(1, 2).
-        If ilt <> 2 Then
-            If ilt = 1 Then
+        If CheckSheetKai <> 2 Then
+            If CheckSheetKai = 1 Then
                 If ma.mh.JusikuKaiMenseki1(1, 3) = 0 And ma.mh.JusikuKaiMenseki1(1, 2) = 0 Then GoTo KoyaRow
                 menseki(1) = VB.Fix(((ma.mh.MaxTakakuMenseki(1, 2) - ma.mh.JusikuKoyaMenseki(1, 2)) * 100) + 0.5) / 100
                 If ma.mh.JusikuKaiMenseki1(1, 3) = 0 Then GoTo RightRow3
@@ -694,117 +694,117 @@ Row3:
             If menseki(0) = 0 Then
             Else
                 outText = ma.ml.ojk
-                tkq()
+                DxfSheetMojiStart()
                 PrintLine(iqa, ma.ml.oif)
-                PrintLine(iqa, ikv + 500)
+                PrintLine(iqa, DxfSheetLeft + 500)
                 PrintLine(iqa, ma.ml.oig)
-                PrintLine(iqa, ikw)
+                PrintLine(iqa, DxfSheetY)
                 PrintLine(iqa, ma.ml.oih)
-                PrintLine(iqa, ilc)
+                PrintLine(iqa, DxfMojiHeight)
                 PrintLine(iqa, ma.ml.oii)
                 PrintLine(iqa, outText)
-                tkr()
+                DxfSheetMojiEnd()
                 outText = Format(menseki(0), ma.ml.kfa)
                 If Len(outText) < 6 Then outText = Space(6 - Len(outText)) & outText
-                tkq()
+                DxfSheetMojiStart()
                 PrintLine(iqa, ma.ml.oif)
-                PrintLine(iqa, ikv + 2300)
+                PrintLine(iqa, DxfSheetLeft + 2300)
                 PrintLine(iqa, ma.ml.oig)
-                PrintLine(iqa, ikw)
+                PrintLine(iqa, DxfSheetY)
                 PrintLine(iqa, ma.ml.oih)
-                PrintLine(iqa, ilc)
+                PrintLine(iqa, DxfMojiHeight)
                 PrintLine(iqa, ma.ml.oii)
                 PrintLine(iqa, outText)
-                tkr()
+                DxfSheetMojiEnd()
                 outText = Format(ma.mh.SonotaJisinRyoku(1, 2), ma.ml.kfa)
                 If Len(outText) < 6 Then outText = Space(6 - Len(outText)) & outText
-                tkq()
+                DxfSheetMojiStart()
                 PrintLine(iqa, ma.ml.oif)
-                PrintLine(iqa, ikv + 4300)
+                PrintLine(iqa, DxfSheetLeft + 4300)
                 PrintLine(iqa, ma.ml.oig)
-                PrintLine(iqa, ikw)
+                PrintLine(iqa, DxfSheetY)
                 PrintLine(iqa, ma.ml.oih)
-                PrintLine(iqa, ilc)
+                PrintLine(iqa, DxfMojiHeight)
                 PrintLine(iqa, ma.ml.oii)
                 PrintLine(iqa, outText)
-                tkr()
+                DxfSheetMojiEnd()
                 outText = Format(VB.Fix((ma.mh.SonotaJisinRyoku(1, 2) * menseki(0) * 100) + 0.5) / 100, ma.ml.kfa)
                 If Len(outText) < 7 Then outText = Space(7 - Len(outText)) & outText
-                tkq()
+                DxfSheetMojiStart()
                 PrintLine(iqa, ma.ml.oif)
-                PrintLine(iqa, ikv + 6200)
+                PrintLine(iqa, DxfSheetLeft + 6200)
                 PrintLine(iqa, ma.ml.oig)
-                PrintLine(iqa, ikw)
+                PrintLine(iqa, DxfSheetY)
                 PrintLine(iqa, ma.ml.oih)
-                PrintLine(iqa, ilc)
+                PrintLine(iqa, DxfMojiHeight)
                 PrintLine(iqa, ma.ml.oii)
                 PrintLine(iqa, outText)
-                tkr()
+                DxfSheetMojiEnd()
             End If
 RightRow3:
             ' The right part of row 3 is keyed on KaiMenseki1(1, 2), not on the computed area.
             If ma.mh.JusikuKaiMenseki1(1, 2) = 0 Then
             Else
                 outText = ma.ml.ojk
-                tkq()
+                DxfSheetMojiStart()
                 PrintLine(iqa, ma.ml.oif)
-                PrintLine(iqa, ikv + 9600)
+                PrintLine(iqa, DxfSheetLeft + 9600)
                 PrintLine(iqa, ma.ml.oig)
-                PrintLine(iqa, ikw)
+                PrintLine(iqa, DxfSheetY)
                 PrintLine(iqa, ma.ml.oih)
-                PrintLine(iqa, ilc)
+                PrintLine(iqa, DxfMojiHeight)
                 PrintLine(iqa, ma.ml.oii)
                 PrintLine(iqa, outText)
-                tkr()
+                DxfSheetMojiEnd()
                 outText = Format(menseki(1), ma.ml.kfa)
                 If Len(outText) < 6 Then outText = Space(6 - Len(outText)) & outText
-                tkq()
+                DxfSheetMojiStart()
                 PrintLine(iqa, ma.ml.oif)
-                PrintLine(iqa, ikv + 11300)
+                PrintLine(iqa, DxfSheetLeft + 11300)
                 PrintLine(iqa, ma.ml.oig)
-                PrintLine(iqa, ikw)
+                PrintLine(iqa, DxfSheetY)
                 PrintLine(iqa, ma.ml.oih)
-                PrintLine(iqa, ilc)
+                PrintLine(iqa, DxfMojiHeight)
                 PrintLine(iqa, ma.ml.oii)
                 PrintLine(iqa, outText)
-                tkr()
+                DxfSheetMojiEnd()
                 outText = Format(ma.mh.SonotaJisinRyoku(1, 2), ma.ml.kfa)
                 If Len(outText) < 6 Then outText = Space(6 - Len(outText)) & outText
-                tkq()
+                DxfSheetMojiStart()
                 PrintLine(iqa, ma.ml.oif)
-                PrintLine(iqa, ikv + 13300)
+                PrintLine(iqa, DxfSheetLeft + 13300)
                 PrintLine(iqa, ma.ml.oig)
-                PrintLine(iqa, ikw)
+                PrintLine(iqa, DxfSheetY)
                 PrintLine(iqa, ma.ml.oih)
-                PrintLine(iqa, ilc)
+                PrintLine(iqa, DxfMojiHeight)
                 PrintLine(iqa, ma.ml.oii)
                 PrintLine(iqa, outText)
-                tkr()
+                DxfSheetMojiEnd()
                 outText = Format(VB.Fix((ma.mh.SonotaJisinRyoku(1, 2) * menseki(1) * 100) + 0.5) / 100, ma.ml.kfa)
                 If Len(outText) < 7 Then outText = Space(7 - Len(outText)) & outText
-                tkq()
+                DxfSheetMojiStart()
                 PrintLine(iqa, ma.ml.oif)
-                PrintLine(iqa, ikv + 15200)
+                PrintLine(iqa, DxfSheetLeft + 15200)
                 PrintLine(iqa, ma.ml.oig)
-                PrintLine(iqa, ikw)
+                PrintLine(iqa, DxfSheetY)
                 PrintLine(iqa, ma.ml.oih)
-                PrintLine(iqa, ilc)
+                PrintLine(iqa, DxfMojiHeight)
                 PrintLine(iqa, ma.ml.oii)
                 PrintLine(iqa, outText)
-                tkr()
+                DxfSheetMojiEnd()
             End If
-            ikw = ikw - ilg
+            DxfSheetY = DxfSheetY - DxfListLineStep
         End If
 ' The Koya row shows, for each side, the areas deducted above, summed without rounding. The row
 ' and its step are skipped when both sides are 0.
 KoyaRow:
-        If ilt = 1 Then
+        If CheckSheetKai = 1 Then
             menseki(0) = ma.mh.JusikuKoyaMenseki(1, 3) + ma.mh.JusikuKoyaMensekiTA1(2, 3) + ma.mh.JusikuKoyaMensekiTA1(3, 3)
             menseki(1) = ma.mh.JusikuKoyaMenseki(1, 2) + ma.mh.JusikuKoyaMensekiTA1(2, 2) + ma.mh.JusikuKoyaMensekiTA1(3, 2)
-        ElseIf ilt = 2 Then
+        ElseIf CheckSheetKai = 2 Then
             menseki(0) = ma.mh.JusikuKoyaMenseki(2, 3) + ma.mh.JusikuKoyaMensekiTA2(3, 3)
             menseki(1) = ma.mh.JusikuKoyaMenseki(2, 2) + ma.mh.JusikuKoyaMensekiTA2(3, 2)
-        ElseIf ilt = 3 Then
+        ElseIf CheckSheetKai = 3 Then
             menseki(0) = ma.mh.JusikuKoyaMenseki(3, 3)
             menseki(1) = ma.mh.JusikuKoyaMenseki(3, 2)
         End If
@@ -813,34 +813,34 @@ KoyaRow:
             If menseki(0) = 0 Then
             Else
                 outText = ma.ml.ojl
-                tkq()
+                DxfSheetMojiStart()
                 PrintLine(iqa, ma.ml.oif)
-                PrintLine(iqa, ikv + 500)
+                PrintLine(iqa, DxfSheetLeft + 500)
                 PrintLine(iqa, ma.ml.oig)
-                PrintLine(iqa, ikw)
+                PrintLine(iqa, DxfSheetY)
                 PrintLine(iqa, ma.ml.oih)
-                PrintLine(iqa, ilc)
+                PrintLine(iqa, DxfMojiHeight)
                 PrintLine(iqa, ma.ml.oii)
                 PrintLine(iqa, outText)
-                tkr()
+                DxfSheetMojiEnd()
                 outText = Format(menseki(0), ma.ml.kfa)
                 If Len(outText) < 6 Then outText = Space(6 - Len(outText)) & outText
-                tkq()
+                DxfSheetMojiStart()
                 PrintLine(iqa, ma.ml.oif)
-                PrintLine(iqa, ikv + 2300)
+                PrintLine(iqa, DxfSheetLeft + 2300)
                 PrintLine(iqa, ma.ml.oig)
-                PrintLine(iqa, ikw)
+                PrintLine(iqa, DxfSheetY)
                 PrintLine(iqa, ma.ml.oih)
-                PrintLine(iqa, ilc)
+                PrintLine(iqa, DxfMojiHeight)
                 PrintLine(iqa, ma.ml.oii)
                 PrintLine(iqa, outText)
-                tkr()
+                DxfSheetMojiEnd()
                 ' The factor follows the deepest row this side was listed in. Storey 1 uses index
                 ' 2 when KaiMenseki1(1, column) is nonzero, else index 1 when KaiMenseki1(0,
                 ' column) is nonzero, else index 0. Storey 2 picks index 1 or 0 on KaiMenseki2(0,
                 ' column). Storey 3 uses JisinRyoku. The right-side block below repeats this on
                 ' column 2.
-                If ilt = 1 Then
+                If CheckSheetKai = 1 Then
                     If ma.mh.JusikuKaiMenseki1(0, 3) = 0 And ma.mh.JusikuKaiMenseki1(1, 3) = 0 Then
                         outText = Format(ma.mh.SonotaJisinRyoku(1, 0), ma.ml.kfa)
                     ElseIf ma.mh.JusikuKaiMenseki1(1, 3) = 0 Then
@@ -848,27 +848,27 @@ KoyaRow:
                     Else
                         outText = Format(ma.mh.SonotaJisinRyoku(1, 2), ma.ml.kfa)
                     End If
-                ElseIf ilt = 2 Then
+                ElseIf CheckSheetKai = 2 Then
                     If ma.mh.JusikuKaiMenseki2(0, 3) = 0 Then
                         outText = Format(ma.mh.SonotaJisinRyoku(2, 0), ma.ml.kfa)
                     Else
                         outText = Format(ma.mh.SonotaJisinRyoku(2, 1), ma.ml.kfa)
                     End If
-                ElseIf ilt = 3 Then
-                    outText = Format(ma.mh.JisinRyoku(ilt), ma.ml.kfa)
+                ElseIf CheckSheetKai = 3 Then
+                    outText = Format(ma.mh.JisinRyoku(CheckSheetKai), ma.ml.kfa)
                 End If
                 If Len(outText) < 6 Then outText = Space(6 - Len(outText)) & outText
-                tkq()
+                DxfSheetMojiStart()
                 PrintLine(iqa, ma.ml.oif)
-                PrintLine(iqa, ikv + 4300)
+                PrintLine(iqa, DxfSheetLeft + 4300)
                 PrintLine(iqa, ma.ml.oig)
-                PrintLine(iqa, ikw)
+                PrintLine(iqa, DxfSheetY)
                 PrintLine(iqa, ma.ml.oih)
-                PrintLine(iqa, ilc)
+                PrintLine(iqa, DxfMojiHeight)
                 PrintLine(iqa, ma.ml.oii)
                 PrintLine(iqa, outText)
-                tkr()
-                If ilt = 1 Then
+                DxfSheetMojiEnd()
+                If CheckSheetKai = 1 Then
                     If ma.mh.JusikuKaiMenseki1(0, 3) = 0 And ma.mh.JusikuKaiMenseki1(1, 3) = 0 Then
                         outText = Format(VB.Fix((ma.mh.SonotaJisinRyoku(1, 0) * menseki(0) * 100) + 0.5) / 100, ma.ml.kfa)
                     ElseIf ma.mh.JusikuKaiMenseki1(1, 3) = 0 Then
@@ -876,53 +876,53 @@ KoyaRow:
                     Else
                         outText = Format(VB.Fix((ma.mh.SonotaJisinRyoku(1, 2) * menseki(0) * 100) + 0.5) / 100, ma.ml.kfa)
                     End If
-                ElseIf ilt = 2 Then
+                ElseIf CheckSheetKai = 2 Then
                     If ma.mh.JusikuKaiMenseki2(0, 3) = 0 Then
                         outText = Format(VB.Fix((ma.mh.SonotaJisinRyoku(2, 0) * menseki(0) * 100) + 0.5) / 100, ma.ml.kfa)
                     Else
                         outText = Format(VB.Fix((ma.mh.SonotaJisinRyoku(2, 1) * menseki(0) * 100) + 0.5) / 100, ma.ml.kfa)
                     End If
-                ElseIf ilt = 3 Then
-                    outText = Format(VB.Fix((ma.mh.JisinRyoku(ilt) * menseki(0) * 100) + 0.5) / 100, ma.ml.kfa)
+                ElseIf CheckSheetKai = 3 Then
+                    outText = Format(VB.Fix((ma.mh.JisinRyoku(CheckSheetKai) * menseki(0) * 100) + 0.5) / 100, ma.ml.kfa)
                 End If
                 If Len(outText) < 7 Then outText = Space(7 - Len(outText)) & outText
-                tkq()
+                DxfSheetMojiStart()
                 PrintLine(iqa, ma.ml.oif)
-                PrintLine(iqa, ikv + 6200)
+                PrintLine(iqa, DxfSheetLeft + 6200)
                 PrintLine(iqa, ma.ml.oig)
-                PrintLine(iqa, ikw)
+                PrintLine(iqa, DxfSheetY)
                 PrintLine(iqa, ma.ml.oih)
-                PrintLine(iqa, ilc)
+                PrintLine(iqa, DxfMojiHeight)
                 PrintLine(iqa, ma.ml.oii)
                 PrintLine(iqa, outText)
-                tkr()
+                DxfSheetMojiEnd()
             End If
             If menseki(1) = 0 Then
             Else
                 outText = ma.ml.ojl
-                tkq()
+                DxfSheetMojiStart()
                 PrintLine(iqa, ma.ml.oif)
-                PrintLine(iqa, ikv + 9600)
+                PrintLine(iqa, DxfSheetLeft + 9600)
                 PrintLine(iqa, ma.ml.oig)
-                PrintLine(iqa, ikw)
+                PrintLine(iqa, DxfSheetY)
                 PrintLine(iqa, ma.ml.oih)
-                PrintLine(iqa, ilc)
+                PrintLine(iqa, DxfMojiHeight)
                 PrintLine(iqa, ma.ml.oii)
                 PrintLine(iqa, outText)
-                tkr()
+                DxfSheetMojiEnd()
                 outText = Format(menseki(1), ma.ml.kfa)
                 If Len(outText) < 6 Then outText = Space(6 - Len(outText)) & outText
-                tkq()
+                DxfSheetMojiStart()
                 PrintLine(iqa, ma.ml.oif)
-                PrintLine(iqa, ikv + 11300)
+                PrintLine(iqa, DxfSheetLeft + 11300)
                 PrintLine(iqa, ma.ml.oig)
-                PrintLine(iqa, ikw)
+                PrintLine(iqa, DxfSheetY)
                 PrintLine(iqa, ma.ml.oih)
-                PrintLine(iqa, ilc)
+                PrintLine(iqa, DxfMojiHeight)
                 PrintLine(iqa, ma.ml.oii)
                 PrintLine(iqa, outText)
-                tkr()
-                If ilt = 1 Then
+                DxfSheetMojiEnd()
+                If CheckSheetKai = 1 Then
                     If ma.mh.JusikuKaiMenseki1(0, 2) = 0 And ma.mh.JusikuKaiMenseki1(1, 2) = 0 Then
                         outText = Format(ma.mh.SonotaJisinRyoku(1, 0), ma.ml.kfa)
                     ElseIf ma.mh.JusikuKaiMenseki1(1, 2) = 0 Then
@@ -930,27 +930,27 @@ KoyaRow:
                     Else
                         outText = Format(ma.mh.SonotaJisinRyoku(1, 2), ma.ml.kfa)
                     End If
-                ElseIf ilt = 2 Then
+                ElseIf CheckSheetKai = 2 Then
                     If ma.mh.JusikuKaiMenseki2(0, 2) = 0 Then
                         outText = Format(ma.mh.SonotaJisinRyoku(2, 0), ma.ml.kfa)
                     Else
                         outText = Format(ma.mh.SonotaJisinRyoku(2, 1), ma.ml.kfa)
                     End If
-                ElseIf ilt = 3 Then
-                    outText = Format(ma.mh.JisinRyoku(ilt), ma.ml.kfa)
+                ElseIf CheckSheetKai = 3 Then
+                    outText = Format(ma.mh.JisinRyoku(CheckSheetKai), ma.ml.kfa)
                 End If
                 If Len(outText) < 6 Then outText = Space(6 - Len(outText)) & outText
-                tkq()
+                DxfSheetMojiStart()
                 PrintLine(iqa, ma.ml.oif)
-                PrintLine(iqa, ikv + 13300)
+                PrintLine(iqa, DxfSheetLeft + 13300)
                 PrintLine(iqa, ma.ml.oig)
-                PrintLine(iqa, ikw)
+                PrintLine(iqa, DxfSheetY)
                 PrintLine(iqa, ma.ml.oih)
-                PrintLine(iqa, ilc)
+                PrintLine(iqa, DxfMojiHeight)
                 PrintLine(iqa, ma.ml.oii)
                 PrintLine(iqa, outText)
-                tkr()
-                If ilt = 1 Then
+                DxfSheetMojiEnd()
+                If CheckSheetKai = 1 Then
                     If ma.mh.JusikuKaiMenseki1(0, 2) = 0 And ma.mh.JusikuKaiMenseki1(1, 2) = 0 Then
                         outText = Format(VB.Fix((ma.mh.SonotaJisinRyoku(1, 0) * menseki(1) * 100) + 0.5) / 100, ma.ml.kfa)
                     ElseIf ma.mh.JusikuKaiMenseki1(1, 2) = 0 Then
@@ -958,322 +958,322 @@ KoyaRow:
                     Else
                         outText = Format(VB.Fix((ma.mh.SonotaJisinRyoku(1, 2) * menseki(1) * 100) + 0.5) / 100, ma.ml.kfa)
                     End If
-                ElseIf ilt = 2 Then
+                ElseIf CheckSheetKai = 2 Then
                     If ma.mh.JusikuKaiMenseki2(0, 2) = 0 Then
                         outText = Format(VB.Fix((ma.mh.SonotaJisinRyoku(2, 0) * menseki(1) * 100) + 0.5) / 100, ma.ml.kfa)
                     Else
                         outText = Format(VB.Fix((ma.mh.SonotaJisinRyoku(2, 1) * menseki(1) * 100) + 0.5) / 100, ma.ml.kfa)
                     End If
-                ElseIf ilt = 3 Then
-                    outText = Format(VB.Fix((ma.mh.JisinRyoku(ilt) * menseki(1) * 100) + 0.5) / 100, ma.ml.kfa)
+                ElseIf CheckSheetKai = 3 Then
+                    outText = Format(VB.Fix((ma.mh.JisinRyoku(CheckSheetKai) * menseki(1) * 100) + 0.5) / 100, ma.ml.kfa)
                 End If
                 If Len(outText) < 7 Then outText = Space(7 - Len(outText)) & outText
-                tkq()
+                DxfSheetMojiStart()
                 PrintLine(iqa, ma.ml.oif)
-                PrintLine(iqa, ikv + 15200)
+                PrintLine(iqa, DxfSheetLeft + 15200)
                 PrintLine(iqa, ma.ml.oig)
-                PrintLine(iqa, ikw)
+                PrintLine(iqa, DxfSheetY)
                 PrintLine(iqa, ma.ml.oih)
-                PrintLine(iqa, ilc)
+                PrintLine(iqa, DxfMojiHeight)
                 PrintLine(iqa, ma.ml.oii)
                 PrintLine(iqa, outText)
-                tkr()
+                DxfSheetMojiEnd()
             End If
-            ikw = ikw - ilg
+            DxfSheetY = DxfSheetY - DxfListLineStep
         End If
         ' The totals row shows the full MaxTakakuMenseki for each side and the required length:
         ' HituyoKabe1P4X index 1 on the left, index 0 on the right. Both were zeroed above for a
         ' side with no area.
         outText = ma.ml.ojm
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 500)
+        PrintLine(iqa, DxfSheetLeft + 500)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        tkq()
+        DxfSheetMojiEnd()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 9600)
+        PrintLine(iqa, DxfSheetLeft + 9600)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        outText = Format(ma.mh.MaxTakakuMenseki(ilt, 3), ma.ml.kfa)
+        DxfSheetMojiEnd()
+        outText = Format(ma.mh.MaxTakakuMenseki(CheckSheetKai, 3), ma.ml.kfa)
         If Len(outText) < 6 Then outText = Space(6 - Len(outText)) & outText
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 2300)
+        PrintLine(iqa, DxfSheetLeft + 2300)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        outText = Format(ma.mh.MaxTakakuMenseki(ilt, 2), ma.ml.kfa)
+        DxfSheetMojiEnd()
+        outText = Format(ma.mh.MaxTakakuMenseki(CheckSheetKai, 2), ma.ml.kfa)
         If Len(outText) < 6 Then outText = Space(6 - Len(outText)) & outText
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 11300)
+        PrintLine(iqa, DxfSheetLeft + 11300)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        outText = Format(ma.mh.HituyoKabe1P4X(ilt, 1), ma.ml.kfa)
+        DxfSheetMojiEnd()
+        outText = Format(ma.mh.HituyoKabe1P4X(CheckSheetKai, 1), ma.ml.kfa)
         If Len(outText) < 7 Then outText = Space(7 - Len(outText)) & outText
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 6200)
+        PrintLine(iqa, DxfSheetLeft + 6200)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        outText = Format(ma.mh.HituyoKabe1P4X(ilt, 0), ma.ml.kfa)
+        DxfSheetMojiEnd()
+        outText = Format(ma.mh.HituyoKabe1P4X(CheckSheetKai, 0), ma.ml.kfa)
         If Len(outText) < 7 Then outText = Space(7 - Len(outText)) & outText
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 15200)
+        PrintLine(iqa, DxfSheetLeft + 15200)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        ikw = ikw - ilf
-        tks()
-        ikw = ikw - ile
+        DxfSheetMojiEnd()
+        DxfSheetY = DxfSheetY - DxfBandDrop
+        DxfSheetDivider()
+        DxfSheetY = DxfSheetY - DxfRuleGap
         ' These headings are centred on the full string width, unlike the single-character labels
         ' earlier.
         outText = ma.ml.lzp
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
         If ma.mh.DxfCADType = 1 Then
-            PrintLine(iqa, ikv + 4500 - ((Len(outText) * ilc) / 2))
+            PrintLine(iqa, DxfSheetLeft + 4500 - ((Len(outText) * DxfMojiHeight) / 2))
         Else
-            PrintLine(iqa, ikv + 4500 - ((Len(outText) * ilc * ild) / 2))
+            PrintLine(iqa, DxfSheetLeft + 4500 - ((Len(outText) * DxfMojiHeight * DxfSheetScale) / 2))
         End If
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        tkq()
+        DxfSheetMojiEnd()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
         If ma.mh.DxfCADType = 1 Then
-            PrintLine(iqa, ikv + 13500 - ((Len(outText) * ilc) / 2))
+            PrintLine(iqa, DxfSheetLeft + 13500 - ((Len(outText) * DxfMojiHeight) / 2))
         Else
-            PrintLine(iqa, ikv + 13500 - ((Len(outText) * ilc * ild) / 2))
+            PrintLine(iqa, DxfSheetLeft + 13500 - ((Len(outText) * DxfMojiHeight * DxfSheetScale) / 2))
         End If
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        ikw = ikw - ilf
-        tks()
-        ikw = ikw - ile
+        DxfSheetMojiEnd()
+        DxfSheetY = DxfSheetY - DxfBandDrop
+        DxfSheetDivider()
+        DxfSheetY = DxfSheetY - DxfRuleGap
         outText = ma.ml.kfx
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 2300)
+        PrintLine(iqa, DxfSheetLeft + 2300)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        tkq()
+        DxfSheetMojiEnd()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 11300)
+        PrintLine(iqa, DxfSheetLeft + 11300)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
+        DxfSheetMojiEnd()
         outText = ma.ml.ojn
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 3700)
+        PrintLine(iqa, DxfSheetLeft + 3700)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        tkq()
+        DxfSheetMojiEnd()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 12700)
+        PrintLine(iqa, DxfSheetLeft + 12700)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
+        DxfSheetMojiEnd()
         outText = ma.ml.oku
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 4900)
+        PrintLine(iqa, DxfSheetLeft + 4900)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        tkq()
+        DxfSheetMojiEnd()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 13900)
+        PrintLine(iqa, DxfSheetLeft + 13900)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
+        DxfSheetMojiEnd()
         outText = ma.ml.ojo
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 6500)
+        PrintLine(iqa, DxfSheetLeft + 6500)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        tkq()
+        DxfSheetMojiEnd()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 15500)
+        PrintLine(iqa, DxfSheetLeft + 15500)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
+        DxfSheetMojiEnd()
         ' One row step splits the column headings into two lines, and ojp appears twice in each
         ' half.
-        ikw = ikw - ilg
+        DxfSheetY = DxfSheetY - DxfListLineStep
         outText = ma.ml.lsc
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 2300)
+        PrintLine(iqa, DxfSheetLeft + 2300)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        tkq()
+        DxfSheetMojiEnd()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 11300)
+        PrintLine(iqa, DxfSheetLeft + 11300)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
+        DxfSheetMojiEnd()
         outText = ma.ml.ojp
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 4900)
+        PrintLine(iqa, DxfSheetLeft + 4900)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        tkq()
+        DxfSheetMojiEnd()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 13900)
+        PrintLine(iqa, DxfSheetLeft + 13900)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        tkq()
+        DxfSheetMojiEnd()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 6500)
+        PrintLine(iqa, DxfSheetLeft + 6500)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        tkq()
+        DxfSheetMojiEnd()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 15500)
+        PrintLine(iqa, DxfSheetLeft + 15500)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        ikw = ikw - ilf
-        tks()
-        ' A gap of 150 rather than ile precedes the wall lists.
-        ikw = ikw - 150
-        ' The left half lists the UX walls of storey ilt, one per line at y = ikw - n * ilg. ikw
+        DxfSheetMojiEnd()
+        DxfSheetY = DxfSheetY - DxfBandDrop
+        DxfSheetDivider()
+        ' A gap of 150 rather than DxfRuleGap precedes the wall lists.
+        DxfSheetY = DxfSheetY - 150
+        ' The left half lists the UX walls of storey CheckSheetKai, one per line at y = DxfSheetY - n * DxfListLineStep. DxfSheetY
         ' is not moved inside the loop, so the DX list on the right starts at the same height.
-        For n = 1 To ilh(ilt)
-            If ilt = 1 Then
+        For n = 1 To ilh(CheckSheetKai)
+            If CheckSheetKai = 1 Then
                 ' Column 0 is shown divided by 1000 and column 2 divided by 10. Columns 1 and 3
                 ' are shown as stored.
                 outText = Format(ma.mh.KabeJusokuData1UX(n, 0) / 1000, ma.ml.lmt)
             End If
-            If ilt = 2 Then
+            If CheckSheetKai = 2 Then
                 outText = Format(ma.mh.KabeJusokuData2UX(n, 0) / 1000, ma.ml.lmt)
             End If
-            If ilt = 3 Then
+            If CheckSheetKai = 3 Then
                 outText = Format(ma.mh.KabeJusokuData3UX(n, 0) / 1000, ma.ml.lmt)
             End If
             If Len(outText) < 6 Then outText = Space(6 - Len(outText)) & outText
-            tkq()
+            DxfSheetMojiStart()
             PrintLine(iqa, ma.ml.oif)
-            PrintLine(iqa, ikv + 2000)
+            PrintLine(iqa, DxfSheetLeft + 2000)
             PrintLine(iqa, ma.ml.oig)
-            PrintLine(iqa, ikw - (n * ilg))
+            PrintLine(iqa, DxfSheetY - (n * DxfListLineStep))
             PrintLine(iqa, ma.ml.oih)
-            PrintLine(iqa, ilc)
+            PrintLine(iqa, DxfMojiHeight)
             PrintLine(iqa, ma.ml.oii)
             PrintLine(iqa, outText)
-            tkr()
+            DxfSheetMojiEnd()
             outText = ""
             ' The mark state is reset for each wall, so a mark never carries over to the next
             ' line.
             markText = ""
             markNo = 0
-            If ilt = 1 Then
+            If CheckSheetKai = 1 Then
                 yosoNo = Val(ma.mh.KabeJusokuData1UX(n, 5))
                 ' Column 5 holds a 1-based element number. Only values from 1 to 20 are looked up,
                 ' as row yosoNo - 1 of KabeYoso. Any other value leaves the wall unmarked.
@@ -1289,7 +1289,7 @@ KoyaRow:
                 End If
                 outText = Format(ma.mh.KabeJusokuData1UX(n, 1), ma.ml.kfa)
             End If
-            If ilt = 2 Then
+            If CheckSheetKai = 2 Then
                 yosoNo = Val(ma.mh.KabeJusokuData2UX(n, 5))
                 If yosoNo >= 1 And yosoNo <= 20 Then
                     yosoNo = yosoNo - 1
@@ -1299,7 +1299,7 @@ KoyaRow:
                 End If
                 outText = Format(ma.mh.KabeJusokuData2UX(n, 1), ma.ml.kfa)
             End If
-            If ilt = 3 Then
+            If CheckSheetKai = 3 Then
                 yosoNo = Val(ma.mh.KabeJusokuData3UX(n, 5))
                 If yosoNo >= 1 And yosoNo <= 20 Then
                     yosoNo = yosoNo - 1
@@ -1337,44 +1337,44 @@ KoyaRow:
             ' Padding is applied after the mark prefix, so the mark counts toward the 7-character
             ' width.
             If Len(outText) < 7 Then outText = Space(7 - Len(outText)) & outText
-            tkq()
+            DxfSheetMojiStart()
             PrintLine(iqa, ma.ml.oif)
-            PrintLine(iqa, ikv + 3400)
+            PrintLine(iqa, DxfSheetLeft + 3400)
             PrintLine(iqa, ma.ml.oig)
-            PrintLine(iqa, ikw - (n * ilg))
+            PrintLine(iqa, DxfSheetY - (n * DxfListLineStep))
             PrintLine(iqa, ma.ml.oih)
-            PrintLine(iqa, ilc)
+            PrintLine(iqa, DxfMojiHeight)
             PrintLine(iqa, ma.ml.oii)
             PrintLine(iqa, outText)
-            tkr()
-            If ilt = 1 Then
+            DxfSheetMojiEnd()
+            If CheckSheetKai = 1 Then
                 outText = Format(ma.mh.KabeJusokuData1UX(n, 2) / 10, ma.ml.kfa)
             End If
-            If ilt = 2 Then
+            If CheckSheetKai = 2 Then
                 outText = Format(ma.mh.KabeJusokuData2UX(n, 2) / 10, ma.ml.kfa)
             End If
-            If ilt = 3 Then
+            If CheckSheetKai = 3 Then
                 outText = Format(ma.mh.KabeJusokuData3UX(n, 2) / 10, ma.ml.kfa)
             End If
             If Len(outText) < 7 Then outText = Space(7 - Len(outText)) & outText
-            tkq()
+            DxfSheetMojiStart()
             PrintLine(iqa, ma.ml.oif)
-            PrintLine(iqa, ikv + 4600)
+            PrintLine(iqa, DxfSheetLeft + 4600)
             PrintLine(iqa, ma.ml.oig)
-            PrintLine(iqa, ikw - (n * ilg))
+            PrintLine(iqa, DxfSheetY - (n * DxfListLineStep))
             PrintLine(iqa, ma.ml.oih)
-            PrintLine(iqa, ilc)
+            PrintLine(iqa, DxfMojiHeight)
             PrintLine(iqa, ma.ml.oii)
             PrintLine(iqa, outText)
-            tkr()
+            DxfSheetMojiEnd()
             outText = ""
-            If ilt = 1 Then
+            If CheckSheetKai = 1 Then
                 outText = Format(ma.mh.KabeJusokuData1UX(n, 3), ma.ml.kfa)
             End If
-            If ilt = 2 Then
+            If CheckSheetKai = 2 Then
                 outText = Format(ma.mh.KabeJusokuData2UX(n, 3), ma.ml.kfa)
             End If
-            If ilt = 3 Then
+            If CheckSheetKai = 3 Then
                 outText = Format(ma.mh.KabeJusokuData3UX(n, 3), ma.ml.kfa)
             End If
             If markNo > 0 Then
@@ -1383,44 +1383,44 @@ KoyaRow:
             ' Column 3 is padded to 9 characters, wider than the other columns, and it also
             ' carries the mark.
             If Len(outText) < 9 Then outText = Space(9 - Len(outText)) & outText
-            tkq()
+            DxfSheetMojiStart()
             PrintLine(iqa, ma.ml.oif)
-            PrintLine(iqa, ikv + 6200)
+            PrintLine(iqa, DxfSheetLeft + 6200)
             PrintLine(iqa, ma.ml.oig)
-            PrintLine(iqa, ikw - (n * ilg))
+            PrintLine(iqa, DxfSheetY - (n * DxfListLineStep))
             PrintLine(iqa, ma.ml.oih)
-            PrintLine(iqa, ilc)
+            PrintLine(iqa, DxfMojiHeight)
             PrintLine(iqa, ma.ml.oii)
             PrintLine(iqa, outText)
-            tkr()
+            DxfSheetMojiEnd()
         Next n
         ' The right half uses the same layout for the DX walls, with every x shifted 9000 from the
         ' UX columns.
-        For n = 1 To ili(ilt)
-            If ilt = 1 Then
+        For n = 1 To ili(CheckSheetKai)
+            If CheckSheetKai = 1 Then
                 outText = Format(ma.mh.KabeJusokuData1DX(n, 0) / 1000, ma.ml.lmt)
             End If
-            If ilt = 2 Then
+            If CheckSheetKai = 2 Then
                 outText = Format(ma.mh.KabeJusokuData2DX(n, 0) / 1000, ma.ml.lmt)
             End If
-            If ilt = 3 Then
+            If CheckSheetKai = 3 Then
                 outText = Format(ma.mh.KabeJusokuData3DX(n, 0) / 1000, ma.ml.lmt)
             End If
             If Len(outText) < 6 Then outText = Space(6 - Len(outText)) & outText
-            tkq()
+            DxfSheetMojiStart()
             PrintLine(iqa, ma.ml.oif)
-            PrintLine(iqa, ikv + 11000)
+            PrintLine(iqa, DxfSheetLeft + 11000)
             PrintLine(iqa, ma.ml.oig)
-            PrintLine(iqa, ikw - (n * ilg))
+            PrintLine(iqa, DxfSheetY - (n * DxfListLineStep))
             PrintLine(iqa, ma.ml.oih)
-            PrintLine(iqa, ilc)
+            PrintLine(iqa, DxfMojiHeight)
             PrintLine(iqa, ma.ml.oii)
             PrintLine(iqa, outText)
-            tkr()
+            DxfSheetMojiEnd()
             outText = ""
             markText = ""
             markNo = 0
-            If ilt = 1 Then
+            If CheckSheetKai = 1 Then
                 yosoNo = Val(ma.mh.KabeJusokuData1DX(n, 5))
                 If yosoNo >= 1 And yosoNo <= 20 Then
                     yosoNo = yosoNo - 1
@@ -1430,7 +1430,7 @@ KoyaRow:
                 End If
                 outText = Format(ma.mh.KabeJusokuData1DX(n, 1), ma.ml.kfa)
             End If
-            If ilt = 2 Then
+            If CheckSheetKai = 2 Then
                 yosoNo = Val(ma.mh.KabeJusokuData2DX(n, 5))
                 If yosoNo >= 1 And yosoNo <= 20 Then
                     yosoNo = yosoNo - 1
@@ -1440,7 +1440,7 @@ KoyaRow:
                 End If
                 outText = Format(ma.mh.KabeJusokuData2DX(n, 1), ma.ml.kfa)
             End If
-            If ilt = 3 Then
+            If CheckSheetKai = 3 Then
                 yosoNo = Val(ma.mh.KabeJusokuData3DX(n, 5))
                 If yosoNo >= 1 And yosoNo <= 20 Then
                     yosoNo = yosoNo - 1
@@ -1474,174 +1474,174 @@ KoyaRow:
                 outText = markText & outText
             End If
             If Len(outText) < 7 Then outText = Space(7 - Len(outText)) & outText
-            tkq()
+            DxfSheetMojiStart()
             PrintLine(iqa, ma.ml.oif)
-            PrintLine(iqa, ikv + 12400)
+            PrintLine(iqa, DxfSheetLeft + 12400)
             PrintLine(iqa, ma.ml.oig)
-            PrintLine(iqa, ikw - (n * ilg))
+            PrintLine(iqa, DxfSheetY - (n * DxfListLineStep))
             PrintLine(iqa, ma.ml.oih)
-            PrintLine(iqa, ilc)
+            PrintLine(iqa, DxfMojiHeight)
             PrintLine(iqa, ma.ml.oii)
             PrintLine(iqa, outText)
-            tkr()
-            If ilt = 1 Then
+            DxfSheetMojiEnd()
+            If CheckSheetKai = 1 Then
                 outText = Format(ma.mh.KabeJusokuData1DX(n, 2) / 10, ma.ml.kfa)
             End If
-            If ilt = 2 Then
+            If CheckSheetKai = 2 Then
                 outText = Format(ma.mh.KabeJusokuData2DX(n, 2) / 10, ma.ml.kfa)
             End If
-            If ilt = 3 Then
+            If CheckSheetKai = 3 Then
                 outText = Format(ma.mh.KabeJusokuData3DX(n, 2) / 10, ma.ml.kfa)
             End If
             If Len(outText) < 7 Then outText = Space(7 - Len(outText)) & outText
-            tkq()
+            DxfSheetMojiStart()
             PrintLine(iqa, ma.ml.oif)
-            PrintLine(iqa, ikv + 13600)
+            PrintLine(iqa, DxfSheetLeft + 13600)
             PrintLine(iqa, ma.ml.oig)
-            PrintLine(iqa, ikw - (n * ilg))
+            PrintLine(iqa, DxfSheetY - (n * DxfListLineStep))
             PrintLine(iqa, ma.ml.oih)
-            PrintLine(iqa, ilc)
+            PrintLine(iqa, DxfMojiHeight)
             PrintLine(iqa, ma.ml.oii)
             PrintLine(iqa, outText)
-            tkr()
+            DxfSheetMojiEnd()
             outText = ""
-            If ilt = 1 Then
+            If CheckSheetKai = 1 Then
                 outText = Format(ma.mh.KabeJusokuData1DX(n, 3), ma.ml.kfa)
             End If
-            If ilt = 2 Then
+            If CheckSheetKai = 2 Then
                 outText = Format(ma.mh.KabeJusokuData2DX(n, 3), ma.ml.kfa)
             End If
-            If ilt = 3 Then
+            If CheckSheetKai = 3 Then
                 outText = Format(ma.mh.KabeJusokuData3DX(n, 3), ma.ml.kfa)
             End If
             If markNo > 0 Then
                 outText = markText & outText
             End If
             If Len(outText) < 9 Then outText = Space(9 - Len(outText)) & outText
-            tkq()
+            DxfSheetMojiStart()
             PrintLine(iqa, ma.ml.oif)
-            PrintLine(iqa, ikv + 15200)
+            PrintLine(iqa, DxfSheetLeft + 15200)
             PrintLine(iqa, ma.ml.oig)
-            PrintLine(iqa, ikw - (n * ilg))
+            PrintLine(iqa, DxfSheetY - (n * DxfListLineStep))
             PrintLine(iqa, ma.ml.oih)
-            PrintLine(iqa, ilc)
+            PrintLine(iqa, DxfMojiHeight)
             PrintLine(iqa, ma.ml.oii)
             PrintLine(iqa, outText)
-            tkr()
+            DxfSheetMojiEnd()
         Next n
         ' The cursor moves past the longer of the two wall lists. With 4 UX walls, 6 DX walls and
-        ' ilg of 300, ikw drops by 150 + 6 * 300 = 1950. With both lists empty it drops by 150
+        ' DxfListLineStep of 300, DxfSheetY drops by 150 + 6 * 300 = 1950. With both lists empty it drops by 150
         ' only.
-        If ilh(ilt) < ili(ilt) Then
-            n = ili(ilt)
+        If ilh(CheckSheetKai) < ili(CheckSheetKai) Then
+            n = ili(CheckSheetKai)
         Else
-            n = ilh(ilt)
+            n = ilh(CheckSheetKai)
         End If
-        ikw = ikw - 150 - (n * ilg)
-        tks()
-        ikw = ikw - ile
+        DxfSheetY = DxfSheetY - 150 - (n * DxfListLineStep)
+        DxfSheetDivider()
+        DxfSheetY = DxfSheetY - DxfRuleGap
         outText = ma.ml.okk
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 2200)
+        PrintLine(iqa, DxfSheetLeft + 2200)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        tkq()
+        DxfSheetMojiEnd()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 11200)
+        PrintLine(iqa, DxfSheetLeft + 11200)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
+        DxfSheetMojiEnd()
         ' The sums row shows SumKabe1P4X index 1 on the left and index 0 on the right. These sit
         ' in the same columns as the required lengths in the totals row.
-        outText = Format(ma.mh.SumKabe1P4X(ilt, 1), ma.ml.kfa)
+        outText = Format(ma.mh.SumKabe1P4X(CheckSheetKai, 1), ma.ml.kfa)
         If Len(outText) < 7 Then outText = Space(7 - Len(outText)) & outText
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 6200)
+        PrintLine(iqa, DxfSheetLeft + 6200)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        outText = Format(ma.mh.SumKabe1P4X(ilt, 0), ma.ml.kfa)
+        DxfSheetMojiEnd()
+        outText = Format(ma.mh.SumKabe1P4X(CheckSheetKai, 0), ma.ml.kfa)
         If Len(outText) < 7 Then outText = Space(7 - Len(outText)) & outText
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 15200)
+        PrintLine(iqa, DxfSheetLeft + 15200)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        ikw = ikw - ilf
-        tks()
-        ikw = ikw - ile
+        DxfSheetMojiEnd()
+        DxfSheetY = DxfSheetY - DxfBandDrop
+        DxfSheetDivider()
+        DxfSheetY = DxfSheetY - DxfRuleGap
         outText = ma.ml.okl
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 2200)
+        PrintLine(iqa, DxfSheetLeft + 2200)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        tkq()
+        DxfSheetMojiEnd()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 11200)
+        PrintLine(iqa, DxfSheetLeft + 11200)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
+        DxfSheetMojiEnd()
         ' The ratio row shows JusokuRituX index 1 on the left and index 0 on the right. These are
         ' the values the verdict and balance ratio were computed from, after zeroing for an empty
         ' zone.
-        outText = Format(ma.mh.JusokuRituX(ilt, 1), ma.ml.kfa)
+        outText = Format(ma.mh.JusokuRituX(CheckSheetKai, 1), ma.ml.kfa)
         If Len(outText) < 7 Then outText = Space(7 - Len(outText)) & outText
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 6200)
+        PrintLine(iqa, DxfSheetLeft + 6200)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        outText = Format(ma.mh.JusokuRituX(ilt, 0), ma.ml.kfa)
+        DxfSheetMojiEnd()
+        outText = Format(ma.mh.JusokuRituX(CheckSheetKai, 0), ma.ml.kfa)
         If Len(outText) < 7 Then outText = Space(7 - Len(outText)) & outText
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 15200)
+        PrintLine(iqa, DxfSheetLeft + 15200)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        ikw = ikw - ilf
-        tks()
-        ' The divider between the halves is written directly, not through tkq and tkr. It runs as
-        ' two points at x = ikv + 9100, from iky under the second heading down to the current ikw.
+        DxfSheetMojiEnd()
+        DxfSheetY = DxfSheetY - DxfBandDrop
+        DxfSheetDivider()
+        ' The divider between the halves is written directly, not through DxfSheetMojiStart and DxfSheetMojiEnd. It runs as
+        ' two points at x = DxfSheetLeft + 9100, from DxfDividerTop under the second heading down to the current DxfSheetY.
         PrintLine(iqa, ma.ml.oin)
         PrintLine(iqa, ma.ml.oio)
         PrintLine(iqa, ma.ml.kux)
@@ -1650,67 +1650,67 @@ KoyaRow:
         PrintLine(iqa, ma.ml.oir)
         PrintLine(iqa, ma.ml.ois)
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 9100)
+        PrintLine(iqa, DxfSheetLeft + 9100)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, iky)
+        PrintLine(iqa, DxfDividerTop)
         PrintLine(iqa, ma.ml.oit)
-        PrintLine(iqa, ikv + 9100)
+        PrintLine(iqa, DxfSheetLeft + 9100)
         PrintLine(iqa, ma.ml.oiu)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oiv)
-        ikw = ikw - ile
+        DxfSheetY = DxfSheetY - DxfRuleGap
         outText = ma.ml.okm
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 2200)
+        PrintLine(iqa, DxfSheetLeft + 2200)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
+        DxfSheetMojiEnd()
         ' The balance ratio passes at 0.5 or more, so 0.64 gets okn appended and 0.49 gets oko.
         ' The value compared is the truncated ratio, so an exact quotient of 0.499 counts as 0.49
         ' and fails.
-        If ma.mh.JusokuKabeRitu(ilt, 1) >= 0.5 Then
-            outText = Format(ma.mh.JusokuKabeRitu(ilt, 1), ma.ml.kfa) & ma.ml.okn
+        If ma.mh.JusokuKabeRitu(CheckSheetKai, 1) >= 0.5 Then
+            outText = Format(ma.mh.JusokuKabeRitu(CheckSheetKai, 1), ma.ml.kfa) & ma.ml.okn
         Else
-            outText = Format(ma.mh.JusokuKabeRitu(ilt, 1), ma.ml.kfa) & ma.ml.oko
+            outText = Format(ma.mh.JusokuKabeRitu(CheckSheetKai, 1), ma.ml.kfa) & ma.ml.oko
         End If
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 5000)
+        PrintLine(iqa, DxfSheetLeft + 5000)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
+        DxfSheetMojiEnd()
         ' The sufficiency verdict is written only when the balance ratio is below 0.5; at 0.5 or
         ' more this text slot is empty. For example, ratios of 0.4 and 1.2 give a balance of 0.33,
         ' so the verdict is printed, and it is okq because 0.4 is below 1.
-        If ma.mh.JusokuKabeRitu(ilt, 1) >= 0.5 Then
+        If ma.mh.JusokuKabeRitu(CheckSheetKai, 1) >= 0.5 Then
             outText = ""
         Else
-            outText = ma.mh.JusokuKabeHantei(ilt, 1)
+            outText = ma.mh.JusokuKabeHantei(CheckSheetKai, 1)
         End If
-        tkq()
+        DxfSheetMojiStart()
         PrintLine(iqa, ma.ml.oif)
-        PrintLine(iqa, ikv + 9200)
+        PrintLine(iqa, DxfSheetLeft + 9200)
         PrintLine(iqa, ma.ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ma.ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ma.ml.oii)
         PrintLine(iqa, outText)
-        tkr()
-        ikw = ikw - ilf
-        tks()
-        ' A 100 gap and a second tks close the sheet, and tkl runs last.
-        ikw = ikw - 100
-        tks()
-        tkl()
+        DxfSheetMojiEnd()
+        DxfSheetY = DxfSheetY - DxfBandDrop
+        DxfSheetDivider()
+        ' A 100 gap and a second DxfSheetDivider close the sheet, and WriteDxfKabeBalanceY runs last.
+        DxfSheetY = DxfSheetY - 100
+        DxfSheetDivider()
+        WriteDxfKabeBalanceY()
     End Sub
 End Class

@@ -138,7 +138,7 @@ Partial Public Class maincad
 
         ' Reached only after an accepted change. Rejected steps and other keys exit before this
         ' point.
-        tln()
+        RefreshJikugumiView()
         Cursor.Current = Cursors.Default
     End Sub
 End Class

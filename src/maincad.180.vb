@@ -1,7 +1,7 @@
 Partial Public Class maincad
     Inherits Form
 
-    Private Sub tma()
+    Private Sub WriteDxfKabeSiyoTable()
         Dim Mojisize As Integer
         Dim FA As Single
         Dim sv As Integer = 0
@@ -112,120 +112,120 @@ NAX:
 
 JK0:
         'ΙΙͺΗ
-        tkq()
+        DxfSheetMojiStart()
 
         ' Each PrintLine writes one line, so an ml label and its value alternate. Every text
-        ' entity is wrapped by tkq() before and tkr() after, and the pairs must stay in this
+        ' entity is wrapped by DxfSheetMojiStart() before and DxfSheetMojiEnd() after, and the pairs must stay in this
         ' order.
         PrintLine(iqa, ml.oif)
         If mh.DxfCADType = 1 Then
             ' The header is centred on 18000 with an estimated width of 2800, giving
             ' (18000-2800)/2 = 7600, or (18000-2240)/2 = 7880 with FA.
-            PrintLine(iqa, ikv + ((18000 - 2800) / 2))
+            PrintLine(iqa, DxfSheetLeft + ((18000 - 2800) / 2))
         Else
-            PrintLine(iqa, ikv + ((18000 - (2800 * FA)) / 2))
+            PrintLine(iqa, DxfSheetLeft + ((18000 - (2800 * FA)) / 2))
         End If
         PrintLine(iqa, ml.oig)
-        PrintLine(iqa, ikw - 400)
+        PrintLine(iqa, DxfSheetY - 400)
         PrintLine(iqa, ml.oih)
         PrintLine(iqa, ml.nfg)
         PrintLine(iqa, ml.oii)
         PrintLine(iqa, ml.mbt)
 
         '''Oρ
-        tkr()
+        DxfSheetMojiEnd()
 
         'ΚΰNoO(½o^)
-        ikw = ikw - 600
-        ' ikx keeps the y of the table top, and all vertical grid lines run from it down to the
-        ' final ikw.
-        ikx = ikw
-        tks()
+        DxfSheetY = DxfSheetY - 600
+        ' DxfTableTop keeps the y of the table top, and all vertical grid lines run from it down to the
+        ' final DxfSheetY.
+        DxfTableTop = DxfSheetY
+        DxfSheetDivider()
 
-        ikw = ikw - ile
+        DxfSheetY = DxfSheetY - DxfRuleGap
 
 
 
         'HR
-        tkq()
+        DxfSheetMojiStart()
         SBH = ml.kmz
 
         PrintLine(iqa, ml.oif)
         If mh.DxfCADType = 1 Then
             ' Text is centred by estimating its width as character count times Mojisize, scaled by
             ' FA when DxfCADType is not 1. For example, 4 characters centred at 1750 start at
-            ' ikv+1250, or at ikv+1350 with FA 0.8.
-            PrintLine(iqa, ikv + 1750 - ((Len(SBH) * Mojisize) / 2))
+            ' DxfSheetLeft+1250, or at DxfSheetLeft+1350 with FA 0.8.
+            PrintLine(iqa, DxfSheetLeft + 1750 - ((Len(SBH) * Mojisize) / 2))
         Else
-            PrintLine(iqa, ikv + 1750 - ((Len(SBH) * Mojisize * FA) / 2))
+            PrintLine(iqa, DxfSheetLeft + 1750 - ((Len(SBH) * Mojisize * FA) / 2))
         End If
         PrintLine(iqa, ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ml.oih)
         PrintLine(iqa, Mojisize)
         PrintLine(iqa, ml.oii)
         PrintLine(iqa, SBH) 'Nj[j[
 
-        tkr()
+        DxfSheetMojiEnd()
 
         '''wψ
-        tkq()
+        DxfSheetMojiStart()
         SBH = ml.lii
 
         PrintLine(iqa, ml.oif)
         If mh.DxfCADType = 1 Then
             ' Column centres 1750, 7250, 12750 and 16250 lie midway between the grid lines at 0,
             ' 3500, 11000, 14500 and 18000.
-            PrintLine(iqa, ikv + 7250 - ((Len(SBH) * Mojisize) / 2))
+            PrintLine(iqa, DxfSheetLeft + 7250 - ((Len(SBH) * Mojisize) / 2))
         Else
-            PrintLine(iqa, ikv + 7250 - ((Len(SBH) * Mojisize * FA) / 2))
+            PrintLine(iqa, DxfSheetLeft + 7250 - ((Len(SBH) * Mojisize * FA) / 2))
         End If
         PrintLine(iqa, ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ml.oih)
         PrintLine(iqa, Mojisize)
         PrintLine(iqa, ml.oii)
         PrintLine(iqa, SBH) 'Nj[j[
 
-        tkr()
+        DxfSheetMojiEnd()
 
         'OF[Y
-        tkq()
+        DxfSheetMojiStart()
         SBH = ml.lou
 
         PrintLine(iqa, ml.oif)
         If mh.DxfCADType = 1 Then
-            PrintLine(iqa, ikv + 12750 - ((Len(SBH) * Mojisize) / 2))
+            PrintLine(iqa, DxfSheetLeft + 12750 - ((Len(SBH) * Mojisize) / 2))
         Else
-            PrintLine(iqa, ikv + 12750 - ((Len(SBH) * Mojisize * FA) / 2))
+            PrintLine(iqa, DxfSheetLeft + 12750 - ((Len(SBH) * Mojisize * FA) / 2))
         End If
         PrintLine(iqa, ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ml.oih)
         PrintLine(iqa, Mojisize)
         PrintLine(iqa, ml.oii)
         PrintLine(iqa, SBH) 'Nj[j[
 
-        tkr()
+        DxfSheetMojiEnd()
 
         'J[Y
-        tkq()
+        DxfSheetMojiStart()
         SBH = ml.lov
 
         PrintLine(iqa, ml.oif)
         If mh.DxfCADType = 1 Then
-            PrintLine(iqa, ikv + 16250 - ((Len(SBH) * Mojisize) / 2))
+            PrintLine(iqa, DxfSheetLeft + 16250 - ((Len(SBH) * Mojisize) / 2))
         Else
-            PrintLine(iqa, ikv + 16250 - ((Len(SBH) * Mojisize * FA) / 2))
+            PrintLine(iqa, DxfSheetLeft + 16250 - ((Len(SBH) * Mojisize * FA) / 2))
         End If
         PrintLine(iqa, ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ml.oih)
         PrintLine(iqa, Mojisize)
         PrintLine(iqa, ml.oii)
         PrintLine(iqa, SBH) 'Nj[j[
 
-        tkr()
+        DxfSheetMojiEnd()
 
         szc = 0
         ' Siai is set to 0 above, so these counters always start fresh.
@@ -268,7 +268,7 @@ Cd2:
             If fBL3 <> 0 Then
                 For KL = 1 To fBL3
                     ' A row whose multiplier and six list strings match a row already printed is
-                    ' skipped. It is counted in KCad, but ikw does not move and szc does not grow.
+                    ' skipped. It is counted in KCad, but DxfSheetY does not move and szc does not grow.
                     If _
                       sak(KL, 0) = mh.KabeSiyoDB(KabeTenkai2, 0) And _
                       sak(KL, 1) = mh.KabeSiyoList(0, 0) And _
@@ -297,15 +297,15 @@ Cd2:
             sak(fBL3, 6) = mh.KabeSiyoList(2, 1)
 
 
-            ikw = ikw - ilf
+            DxfSheetY = DxfSheetY - DxfBandDrop
 
             'ClrNj[\Ά
-            tks()
+            DxfSheetDivider()
 
 
             '''Oρ
-            ikw = ikw - 400
-            tkq()
+            DxfSheetY = DxfSheetY - 400
+            DxfSheetMojiStart()
 
             SBH = Format(mh.KabeSiyoDB(KabeTenkai2, 0), ml.kfa)
 
@@ -313,21 +313,21 @@ Cd2:
             If mh.DxfCADType = 1 Then
                 ' Row values are shifted left by only a quarter of the estimated width, so 3
                 ' characters start 187.5 left of 1750.
-                PrintLine(iqa, ikv + 1750 - ((Len(SBH) * Mojisize) / 4))
+                PrintLine(iqa, DxfSheetLeft + 1750 - ((Len(SBH) * Mojisize) / 4))
             Else
-                PrintLine(iqa, ikv + 1750 - ((Len(SBH) * Mojisize * FA) / 4))
+                PrintLine(iqa, DxfSheetLeft + 1750 - ((Len(SBH) * Mojisize * FA) / 4))
             End If
             PrintLine(iqa, ml.oig)
-            PrintLine(iqa, ikw)
+            PrintLine(iqa, DxfSheetY)
             PrintLine(iqa, ml.oih)
             PrintLine(iqa, Mojisize)
             PrintLine(iqa, ml.oii)
             PrintLine(iqa, SBH) 'Nj[j[
 
-            tkr()
+            DxfSheetMojiEnd()
 
             '[ΚΗΚΉ΅
-            tkq()
+            DxfSheetMojiStart()
             ' Floor names are joined in floor order 1, 2, 3, and the text is written even when
             ' empty.
             Sene = ""
@@ -343,15 +343,15 @@ Cd2:
             End If
 
             PrintLine(iqa, ml.oif)
-            PrintLine(iqa, ikv + 15950)
+            PrintLine(iqa, DxfSheetLeft + 15950)
             PrintLine(iqa, ml.oig)
-            PrintLine(iqa, ikw)
+            PrintLine(iqa, DxfSheetY)
             PrintLine(iqa, ml.oih)
             PrintLine(iqa, Mojisize)
             PrintLine(iqa, ml.oii)
             PrintLine(iqa, Sene)
 
-            tkr()
+            DxfSheetMojiEnd()
 
 
             'rCZbg
@@ -359,16 +359,16 @@ Cd2:
                 Sene = mh.KabeSiyoList(0, 0)
                 If Sene <> "" Then
                     'AV
-                    tkq()
+                    DxfSheetMojiStart()
                     PrintLine(iqa, ml.oif)
-                    PrintLine(iqa, ikv + 4500)
+                    PrintLine(iqa, DxfSheetLeft + 4500)
                     PrintLine(iqa, ml.oig)
-                    PrintLine(iqa, ikw)
+                    PrintLine(iqa, DxfSheetY)
                     PrintLine(iqa, ml.oih)
                     PrintLine(iqa, Mojisize)
                     PrintLine(iqa, ml.oii)
                     PrintLine(iqa, Sene) 'Nj[j[\Ά
-                    tkr()
+                    DxfSheetMojiEnd()
                 End If
 
                 ' When all three right-hand entries are empty, the first line shows the formatted
@@ -382,105 +382,105 @@ Cd2:
                 End If
 
                 If Sene <> "" Then
-                    tkq()
+                    DxfSheetMojiStart()
                     PrintLine(iqa, ml.oif)
                     If mh.DxfCADType = 1 Then
-                        PrintLine(iqa, ikv + 12750 - ((Len(Sene) * Mojisize) / 4))
+                        PrintLine(iqa, DxfSheetLeft + 12750 - ((Len(Sene) * Mojisize) / 4))
                     Else
-                        PrintLine(iqa, ikv + 12750 - ((Len(Sene) * Mojisize * FA) / 4))
+                        PrintLine(iqa, DxfSheetLeft + 12750 - ((Len(Sene) * Mojisize * FA) / 4))
                     End If
 
                     PrintLine(iqa, ml.oig)
-                    PrintLine(iqa, ikw)
+                    PrintLine(iqa, DxfSheetY)
                     PrintLine(iqa, ml.oih)
                     PrintLine(iqa, Mojisize)
                     PrintLine(iqa, ml.oii)
                     PrintLine(iqa, Sene) 'Nj[j[\Ά
 
-                    tkr()
+                    DxfSheetMojiEnd()
                 End If
 
-                ikw = ikw - ilg
+                DxfSheetY = DxfSheetY - DxfListLineStep
 
                 Sene = mh.KabeSiyoList(1, 0)
                 If Sene <> "" Then
                     'AV
-                    tkq()
+                    DxfSheetMojiStart()
                     PrintLine(iqa, ml.oif)
-                    PrintLine(iqa, ikv + 4500)
+                    PrintLine(iqa, DxfSheetLeft + 4500)
                     PrintLine(iqa, ml.oig)
-                    PrintLine(iqa, ikw)
+                    PrintLine(iqa, DxfSheetY)
                     PrintLine(iqa, ml.oih)
                     PrintLine(iqa, Mojisize)
                     PrintLine(iqa, ml.oii)
                     PrintLine(iqa, Sene) 'Nj[j[\Ά
-                    tkr()
+                    DxfSheetMojiEnd()
                 End If
 
                 Sene = mh.KabeSiyoList(1, 1)
                 If Sene <> "" Then
 
-                    tkq()
+                    DxfSheetMojiStart()
                     PrintLine(iqa, ml.oif)
                     If mh.DxfCADType = 1 Then
-                        PrintLine(iqa, ikv + 12750 - ((Len(Sene) * Mojisize) / 4))
+                        PrintLine(iqa, DxfSheetLeft + 12750 - ((Len(Sene) * Mojisize) / 4))
                     Else
-                        PrintLine(iqa, ikv + 12750 - ((Len(Sene) * Mojisize * FA) / 4))
+                        PrintLine(iqa, DxfSheetLeft + 12750 - ((Len(Sene) * Mojisize * FA) / 4))
                     End If
 
                     PrintLine(iqa, ml.oig)
-                    PrintLine(iqa, ikw)
+                    PrintLine(iqa, DxfSheetY)
                     PrintLine(iqa, ml.oih)
                     PrintLine(iqa, Mojisize)
                     PrintLine(iqa, ml.oii)
                     PrintLine(iqa, Sene)
 
-                    tkr()
+                    DxfSheetMojiEnd()
                 End If
 
-                ikw = ikw - ilg
+                DxfSheetY = DxfSheetY - DxfListLineStep
 
                 Sene = mh.KabeSiyoList(2, 0)
                 If Sene <> "" Then
                     'AV
-                    tkq()
+                    DxfSheetMojiStart()
                     PrintLine(iqa, ml.oif)
-                    PrintLine(iqa, ikv + 4500)
+                    PrintLine(iqa, DxfSheetLeft + 4500)
                     PrintLine(iqa, ml.oig)
-                    PrintLine(iqa, ikw)
+                    PrintLine(iqa, DxfSheetY)
                     PrintLine(iqa, ml.oih)
                     PrintLine(iqa, Mojisize)
                     PrintLine(iqa, ml.oii)
                     PrintLine(iqa, Sene) 'Nj[j[\Ά
-                    tkr()
+                    DxfSheetMojiEnd()
                 End If
 
                 Sene = mh.KabeSiyoList(2, 1)
                 If Sene <> "" Then
-                    tkq()
+                    DxfSheetMojiStart()
 
                     PrintLine(iqa, ml.oif)
                     If mh.DxfCADType = 1 Then
-                        PrintLine(iqa, ikv + 12750 - ((Len(Sene) * Mojisize) / 4))
+                        PrintLine(iqa, DxfSheetLeft + 12750 - ((Len(Sene) * Mojisize) / 4))
                     Else
-                        PrintLine(iqa, ikv + 12750 - ((Len(Sene) * Mojisize * FA) / 4))
+                        PrintLine(iqa, DxfSheetLeft + 12750 - ((Len(Sene) * Mojisize * FA) / 4))
                     End If
                     PrintLine(iqa, ml.oig)
-                    PrintLine(iqa, ikw)
+                    PrintLine(iqa, DxfSheetY)
                     PrintLine(iqa, ml.oih)
                     PrintLine(iqa, Mojisize)
                     PrintLine(iqa, ml.oii)
                     PrintLine(iqa, Sene)
 
-                    tkr()
+                    DxfSheetMojiEnd()
                 End If
 
 
             Else
 
-                ' Without the construction-method option only the spacing is applied, two ilg
+                ' Without the construction-method option only the spacing is applied, two DxfListLineStep
                 ' steps as in the other branch, so rows keep the same height.
-                ikw = ikw - (ilg * 2)
+                DxfSheetY = DxfSheetY - (DxfListLineStep * 2)
 
             End If
 
@@ -496,21 +496,21 @@ Cd4:
 
         'Xgbγ
         '''Oρ
-        ikw = ikw - 150
-        tks()
+        DxfSheetY = DxfSheetY - 150
+        DxfSheetDivider()
 
         If szc < 22 Then
             ' Blank rows fill the leftover slots, 900 down each, so the grid is always 22 rows
             ' tall. With 5 printed rows, 17 fillers are drawn.
             For sx = 1 To (22 - szc)
 
-                ikw = ikw - 900
-                tks()
+                DxfSheetY = DxfSheetY - 900
+                DxfSheetDivider()
 
             Next
         End If
 
-        ' This spans ikv to ikv+18100 at the final ikw.
+        ' This spans DxfSheetLeft to DxfSheetLeft+18100 at the final DxfSheetY.
         PrintLine(iqa, ml.oin)
         PrintLine(iqa, ml.oio)
         PrintLine(iqa, ml.kux)
@@ -520,15 +520,15 @@ Cd4:
         PrintLine(iqa, ml.ois)
 
         PrintLine(iqa, ml.oif)
-        PrintLine(iqa, ikv) 'X^[gΚu
+        PrintLine(iqa, DxfSheetLeft) 'X^[gΚu
         PrintLine(iqa, ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ml.oit)
-        PrintLine(iqa, ikv + 18100)
+        PrintLine(iqa, DxfSheetLeft + 18100)
         PrintLine(iqa, ml.oiu)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ml.oiv)
-        ' These vertical lines at 0, 3500, 11000, 14500 and 18100 run from ikx down to ikw. The
+        ' These vertical lines at 0, 3500, 11000, 14500 and 18100 run from DxfTableTop down to DxfSheetY. The
         ' outer two use ml.ois and the inner three use ml.oiw.
         PrintLine(iqa, ml.oin)
         PrintLine(iqa, ml.oio)
@@ -538,13 +538,13 @@ Cd4:
         PrintLine(iqa, ml.oir)
         PrintLine(iqa, ml.ois)
         PrintLine(iqa, ml.oif)
-        PrintLine(iqa, ikv) 'X^[gΚu
+        PrintLine(iqa, DxfSheetLeft) 'X^[gΚu
         PrintLine(iqa, ml.oig)
-        PrintLine(iqa, ikx)
+        PrintLine(iqa, DxfTableTop)
         PrintLine(iqa, ml.oit)
-        PrintLine(iqa, ikv) 'X^[gΚu
+        PrintLine(iqa, DxfSheetLeft) 'X^[gΚu
         PrintLine(iqa, ml.oiu)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ml.oiv)
 
         PrintLine(iqa, ml.oin)
@@ -556,13 +556,13 @@ Cd4:
         PrintLine(iqa, ml.oiw)
 
         PrintLine(iqa, ml.oif)
-        PrintLine(iqa, ikv + 3500) 'X^[gΚu
+        PrintLine(iqa, DxfSheetLeft + 3500) 'X^[gΚu
         PrintLine(iqa, ml.oig)
-        PrintLine(iqa, ikx)
+        PrintLine(iqa, DxfTableTop)
         PrintLine(iqa, ml.oit)
-        PrintLine(iqa, ikv + 3500) 'X^[gΚu
+        PrintLine(iqa, DxfSheetLeft + 3500) 'X^[gΚu
         PrintLine(iqa, ml.oiu)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ml.oiv)
 
         PrintLine(iqa, ml.oin)
@@ -574,13 +574,13 @@ Cd4:
         PrintLine(iqa, ml.oiw)
 
         PrintLine(iqa, ml.oif)
-        PrintLine(iqa, ikv + 11000) 'X^[gΚu
+        PrintLine(iqa, DxfSheetLeft + 11000) 'X^[gΚu
         PrintLine(iqa, ml.oig)
-        PrintLine(iqa, ikx)
+        PrintLine(iqa, DxfTableTop)
         PrintLine(iqa, ml.oit)
-        PrintLine(iqa, ikv + 11000) 'X^[gΚu
+        PrintLine(iqa, DxfSheetLeft + 11000) 'X^[gΚu
         PrintLine(iqa, ml.oiu)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ml.oiv)
 
         PrintLine(iqa, ml.oin)
@@ -592,13 +592,13 @@ Cd4:
         PrintLine(iqa, ml.oiw)
 
         PrintLine(iqa, ml.oif)
-        PrintLine(iqa, ikv + 14500) 'X^[gΚu
+        PrintLine(iqa, DxfSheetLeft + 14500) 'X^[gΚu
         PrintLine(iqa, ml.oig)
-        PrintLine(iqa, ikx)
+        PrintLine(iqa, DxfTableTop)
         PrintLine(iqa, ml.oit)
-        PrintLine(iqa, ikv + 14500) 'X^[gΚu
+        PrintLine(iqa, DxfSheetLeft + 14500) 'X^[gΚu
         PrintLine(iqa, ml.oiu)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ml.oiv)
 
         PrintLine(iqa, ml.oin)
@@ -610,13 +610,13 @@ Cd4:
         PrintLine(iqa, ml.ois)
 
         PrintLine(iqa, ml.oif)
-        PrintLine(iqa, ikv + 18100) 'X^[gΚu
+        PrintLine(iqa, DxfSheetLeft + 18100) 'X^[gΚu
         PrintLine(iqa, ml.oig)
-        PrintLine(iqa, ikx)
+        PrintLine(iqa, DxfTableTop)
         PrintLine(iqa, ml.oit)
-        PrintLine(iqa, ikv + 18100) 'X^[gΚu
+        PrintLine(iqa, DxfSheetLeft + 18100) 'X^[gΚu
         PrintLine(iqa, ml.oiu)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ml.oiv)
 
     End Sub

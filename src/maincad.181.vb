@@ -1,14 +1,14 @@
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
-    Private ild As Single
-    Private ikx As Single
+    Private DxfSheetScale As Single
+    Private DxfTableTop As Single
 
     ''' <summary>
-    ''' Writes the results table as DXF text and line entities. ikv is the table's left edge; ikw is
+    ''' Writes the results table as DXF text and line entities. DxfSheetLeft is the table's left edge; DxfSheetY is
     ''' the current vertical position and only moves down the page. Column centres are fixed offsets
-    ''' from ikv, and the grid lines at the end must stay in step with them.
+    ''' from DxfSheetLeft, and the grid lines at the end must stay in step with them.
     ''' </summary>
-    Private Sub tmi()
+    Private Sub WriteDxfTokusyuKabeTable()
         Dim i, j As Integer, txt As String
         Dim num As Single
         Dim iHADM(30, 6) As String
@@ -19,138 +19,138 @@ Partial Public Class maincad
                 iHADM(i, j) = ""
             Next
         Next
-        Call tkq()
+        Call DxfSheetMojiStart()
 
-        ' Table title. Every text item below uses the same layout, wrapped in tkq and tkr:
+        ' Table title. Every text item below uses the same layout, wrapped in DxfSheetMojiStart and DxfSheetMojiEnd:
         ' horizontal position after ml.oif, vertical position after ml.oig, height after ml.oih,
         ' then the string after ml.oii.
         PrintLine(iqa, ml.oif)
 
         If mh.DxfCADType = 1 Then
-            PrintLine(iqa, ikv + 7600#)
+            PrintLine(iqa, DxfSheetLeft + 7600#)
         Else
-            ' Centres a title about 2800*ild wide on an 18000-wide table. With ild = 1 this gives
-            ' ikv + 7600, the same as the fixed value used for DxfCADType 1.
-            PrintLine(iqa, ikv + ((18000 - 2800 * ild) / 2))
+            ' Centres a title about 2800*DxfSheetScale wide on an 18000-wide table. With DxfSheetScale = 1 this gives
+            ' DxfSheetLeft + 7600, the same as the fixed value used for DxfCADType 1.
+            PrintLine(iqa, DxfSheetLeft + ((18000 - 2800 * DxfSheetScale) / 2))
         End If
 
         PrintLine(iqa, ml.oig)
-        PrintLine(iqa, ikw - 400)
+        PrintLine(iqa, DxfSheetY - 400)
         PrintLine(iqa, ml.oih)
         PrintLine(iqa, ml.nfg)
         PrintLine(iqa, ml.oii)
         PrintLine(iqa, ml.oij)
-        Call tkr()
+        Call DxfSheetMojiEnd()
 
-        ' ikx keeps the table's top edge. Every vertical grid line at the end runs from ikx down
-        ' to the final ikw, so ikx must not change after this point.
-        ikw = ikw - 600 : ikx = ikw
-        Call tks()
-        ikw = ikw - ile
-        Call tkq()
+        ' DxfTableTop keeps the table's top edge. Every vertical grid line at the end runs from DxfTableTop down
+        ' to the final DxfSheetY, so DxfTableTop must not change after this point.
+        DxfSheetY = DxfSheetY - 600 : DxfTableTop = DxfSheetY
+        Call DxfSheetDivider()
+        DxfSheetY = DxfSheetY - DxfRuleGap
+        Call DxfSheetMojiStart()
         txt = ml.oae
         PrintLine(iqa, ml.oif)
 
         If mh.DxfCADType = 1 Then
-            ' Centres a heading on its column. Each character is taken as ilc wide, and scaled by
-            ' ild when DxfCADType is not 1. For example, 4 characters with ilc = 200 start at 750
+            ' Centres a heading on its column. Each character is taken as DxfMojiHeight wide, and scaled by
+            ' DxfSheetScale when DxfCADType is not 1. For example, 4 characters with DxfMojiHeight = 200 start at 750
             ' - 400 = 350.
-            PrintLine(iqa, ikv + 750 - Len(txt) * ilc / 2)
+            PrintLine(iqa, DxfSheetLeft + 750 - Len(txt) * DxfMojiHeight / 2)
         Else
-            PrintLine(iqa, ikv + 750 - Len(txt) * ilc * ild / 2)
+            PrintLine(iqa, DxfSheetLeft + 750 - Len(txt) * DxfMojiHeight * DxfSheetScale / 2)
         End If
 
         PrintLine(iqa, ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ml.oii)
         PrintLine(iqa, txt)
-        Call tkr()
+        Call DxfSheetMojiEnd()
 
-        Call tkq()
+        Call DxfSheetMojiStart()
         txt = ml.kmz
         PrintLine(iqa, ml.oif)
 
         If mh.DxfCADType = 1 Then
             ' Heading centres 750, 2750, 8500, 14250 and 16750 are the midpoints of the columns
             ' bounded by the grid lines at 0, 1500, 4000, 13000, 15500 and 18000.
-            PrintLine(iqa, ikv + 2750 - Len(txt) * ilc / 2)
+            PrintLine(iqa, DxfSheetLeft + 2750 - Len(txt) * DxfMojiHeight / 2)
         Else
-            PrintLine(iqa, ikv + 2750 - Len(txt) * ilc * ild / 2)
+            PrintLine(iqa, DxfSheetLeft + 2750 - Len(txt) * DxfMojiHeight * DxfSheetScale / 2)
         End If
 
         PrintLine(iqa, ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ml.oii)
         PrintLine(iqa, txt)
-        Call tkr()
+        Call DxfSheetMojiEnd()
 
-        Call tkq()
+        Call DxfSheetMojiStart()
         txt = ml.lii
         PrintLine(iqa, ml.oif)
 
         If mh.DxfCADType = 1 Then
-            PrintLine(iqa, ikv + 8500 - Len(txt) * ilc / 2)
+            PrintLine(iqa, DxfSheetLeft + 8500 - Len(txt) * DxfMojiHeight / 2)
         Else
-            PrintLine(iqa, ikv + 8500 - Len(txt) * ilc * ild / 2)
+            PrintLine(iqa, DxfSheetLeft + 8500 - Len(txt) * DxfMojiHeight * DxfSheetScale / 2)
         End If
 
         PrintLine(iqa, ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ml.oii)
         PrintLine(iqa, txt)
-        Call tkr()
+        Call DxfSheetMojiEnd()
 
-        Call tkq()
+        Call DxfSheetMojiStart()
         txt = ml.lou
         PrintLine(iqa, ml.oif)
 
         If mh.DxfCADType = 1 Then
-            PrintLine(iqa, ikv + 14250 - Len(txt) * ilc / 2)
+            PrintLine(iqa, DxfSheetLeft + 14250 - Len(txt) * DxfMojiHeight / 2)
         Else
-            PrintLine(iqa, ikv + 14250 - Len(txt) * ilc * ild / 2)
+            PrintLine(iqa, DxfSheetLeft + 14250 - Len(txt) * DxfMojiHeight * DxfSheetScale / 2)
         End If
 
         PrintLine(iqa, ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ml.oii)
         PrintLine(iqa, txt)
-        Call tkr()
+        Call DxfSheetMojiEnd()
 
-        Call tkq()
+        Call DxfSheetMojiStart()
         txt = ml.lov
         PrintLine(iqa, ml.oif)
 
         If mh.DxfCADType = 1 Then
-            PrintLine(iqa, ikv + 16750 - Len(txt) * ilc / 2)
+            PrintLine(iqa, DxfSheetLeft + 16750 - Len(txt) * DxfMojiHeight / 2)
         Else
-            PrintLine(iqa, ikv + 16750 - Len(txt) * ilc * ild / 2)
+            PrintLine(iqa, DxfSheetLeft + 16750 - Len(txt) * DxfMojiHeight * DxfSheetScale / 2)
         End If
 
         PrintLine(iqa, ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ml.oih)
-        PrintLine(iqa, ilc)
+        PrintLine(iqa, DxfMojiHeight)
         PrintLine(iqa, ml.oii)
         PrintLine(iqa, txt)
-        Call tkr()
+        Call DxfSheetMojiEnd()
 
-        ikw = ikw - ilf
+        DxfSheetY = DxfSheetY - DxfBandDrop
 
-        Call tks()
+        Call DxfSheetDivider()
 
         ' Writes exactly twenty wall rows, 0 to 19. Each row is 400 below the previous separator
-        ' and has three sub-lines spaced ilg apart, holding KabeYoso columns 0/3, 1/4 and 2/5.
+        ' and has three sub-lines spaced DxfListLineStep apart, holding KabeYoso columns 0/3, 1/4 and 2/5.
         For i = 0 To 19
-            ikw = ikw - 400
-            Call tkq()
+            DxfSheetY = DxfSheetY - 400
+            Call DxfSheetMojiStart()
             If i = 0 Then txt = ml.lpb
             If i = 1 Then txt = ml.lpc
             If i = 2 Then txt = ml.lpd
@@ -176,18 +176,18 @@ Partial Public Class maincad
             PrintLine(iqa, ml.oif)
 
             If mh.DxfCADType = 1 Then
-                PrintLine(iqa, ikv + 750 - Len(txt) * ilc / 2)
+                PrintLine(iqa, DxfSheetLeft + 750 - Len(txt) * DxfMojiHeight / 2)
             Else
-                PrintLine(iqa, ikv + 750 - Len(txt) * ilc * ild / 2)
+                PrintLine(iqa, DxfSheetLeft + 750 - Len(txt) * DxfMojiHeight * DxfSheetScale / 2)
             End If
 
             PrintLine(iqa, ml.oig)
-            PrintLine(iqa, ikw)
+            PrintLine(iqa, DxfSheetY)
             PrintLine(iqa, ml.oih)
-            PrintLine(iqa, ilc)
+            PrintLine(iqa, DxfMojiHeight)
             PrintLine(iqa, ml.oii)
             PrintLine(iqa, txt)
-            Call tkr()
+            Call DxfSheetMojiEnd()
 
             ' The classification marks are only looked for when this row has a value and there are
             ' CAD entries to scan.
@@ -195,28 +195,28 @@ Partial Public Class maincad
                 ' This mark sits 600 below the row's first sub-line in the first column, in the
                 ' same place as the ml.oil text that goes in the value column.
                 If Val(mh.KabeYoso(i, 6)) > 5# And Val(mh.KabeYoso(i, 14)) = 1# Then
-                    Call tkq()
+                    Call DxfSheetMojiStart()
                     txt = ml.oik
                     PrintLine(iqa, ml.oif)
 
                     If mh.DxfCADType = 1 Then
-                        PrintLine(iqa, ikv + 750 - Len(txt) * ilc / 2)
+                        PrintLine(iqa, DxfSheetLeft + 750 - Len(txt) * DxfMojiHeight / 2)
                     Else
-                        PrintLine(iqa, ikv + 750 - Len(txt) * ilc * ild / 2)
+                        PrintLine(iqa, DxfSheetLeft + 750 - Len(txt) * DxfMojiHeight * DxfSheetScale / 2)
                     End If
 
                     PrintLine(iqa, ml.oig)
-                    PrintLine(iqa, ikw - 600)
+                    PrintLine(iqa, DxfSheetY - 600)
                     PrintLine(iqa, ml.oih)
-                    PrintLine(iqa, ilc)
+                    PrintLine(iqa, DxfMojiHeight)
                     PrintLine(iqa, ml.oii)
                     PrintLine(iqa, txt)
-                    Call tkr()
+                    Call DxfSheetMojiEnd()
 
                 End If
 
                 'KABE BUNRUI SABUN START
-                Call tkq()
+                Call DxfSheetMojiStart()
                 flg(0) = 0 : flg(1) = 0 : flg(2) = 0
 
                 ' CadData is read from index 1 to LineCount. Row numbers in column 15 start at 1,
@@ -243,15 +243,15 @@ Partial Public Class maincad
 
                 PrintLine(iqa, ml.oif)
                 ' Not centred: the mark text starts at a fixed offset inside the last column.
-                PrintLine(iqa, ikv + 16450)
+                PrintLine(iqa, DxfSheetLeft + 16450)
 
                 PrintLine(iqa, ml.oig)
-                PrintLine(iqa, ikw)
+                PrintLine(iqa, DxfSheetY)
                 PrintLine(iqa, ml.oih)
-                PrintLine(iqa, ilc)
+                PrintLine(iqa, DxfMojiHeight)
                 PrintLine(iqa, ml.oii)
                 PrintLine(iqa, txt)
-                Call tkr()
+                Call DxfSheetMojiEnd()
 
             End If
             'KABE BUNRUI SABUN END
@@ -260,43 +260,43 @@ Partial Public Class maincad
                 ' When the value is over 5 and column 14 is 1, this first branch handles the row.
                 ' The special-wall branch that uses column 8 is then never tried.
                 If Val(mh.KabeYoso(i, 6)) > 5# And Val(mh.KabeYoso(i, 14)) = 1# Then
-                    Call tkq()
+                    Call DxfSheetMojiStart()
                     txt = Format(mh.KabeYoso(i, 6), ml.kfa)
                     PrintLine(iqa, ml.oif)
 
                     If mh.DxfCADType = 1 Then
-                        ' Number text is taken as half-width, so only a quarter of Len*ilc is
-                        ' subtracted. For example, 4 characters with ilc = 200 start at 2750 - 200
+                        ' Number text is taken as half-width, so only a quarter of Len*DxfMojiHeight is
+                        ' subtracted. For example, 4 characters with DxfMojiHeight = 200 start at 2750 - 200
                         ' = 2550.
-                        PrintLine(iqa, ikv + 2750 - Len(txt) * ilc / 4)
+                        PrintLine(iqa, DxfSheetLeft + 2750 - Len(txt) * DxfMojiHeight / 4)
                     Else
-                        PrintLine(iqa, ikv + 2750 - Len(txt) * ilc * ild / 4)
+                        PrintLine(iqa, DxfSheetLeft + 2750 - Len(txt) * DxfMojiHeight * DxfSheetScale / 4)
                     End If
 
                     PrintLine(iqa, ml.oig)
-                    PrintLine(iqa, ikw)
+                    PrintLine(iqa, DxfSheetY)
                     PrintLine(iqa, ml.oih)
-                    PrintLine(iqa, ilc)
+                    PrintLine(iqa, DxfMojiHeight)
                     PrintLine(iqa, ml.oii)
                     PrintLine(iqa, txt)
-                    Call tkr()
+                    Call DxfSheetMojiEnd()
 
                     ' The second value is written only when column 9 is 1, the value is below
                     ' column 13 and Nchi50upChk is set. It goes 600 lower, at offset 1900, so that
                     ' it lies under the main value.
                     If Val(mh.KabeYoso(i, 9)) = 1# And Val(mh.KabeYoso(i, 6)) < Val(mh.KabeYoso(i, 13)) And mh.Nchi50upChk = True Then
                         num = mh.KabeYoso(i, 13)
-                        Call tkq()
+                        Call DxfSheetMojiStart()
                         txt = ml.oil & Format(num, ml.kfa)
                         PrintLine(iqa, ml.oif)
-                        PrintLine(iqa, ikv + 1900)
+                        PrintLine(iqa, DxfSheetLeft + 1900)
                         PrintLine(iqa, ml.oig)
-                        PrintLine(iqa, ikw - 600)
+                        PrintLine(iqa, DxfSheetY - 600)
                         PrintLine(iqa, ml.oih)
-                        PrintLine(iqa, ilc)
+                        PrintLine(iqa, DxfMojiHeight)
                         PrintLine(iqa, ml.oii)
                         PrintLine(iqa, txt)
-                        Call tkr()
+                        Call DxfSheetMojiEnd()
 
                     End If
                 Else
@@ -305,89 +305,89 @@ Partial Public Class maincad
                     ' TokusyuKabeNkeisanChk is set, or nothing.
                     If Val(mh.KabeYoso(i, 9)) = 1# And Val(mh.KabeYoso(i, 6)) < Val(mh.KabeYoso(i, 13)) And mh.Nchi50upChk = True Then
 
-                        Call tkq()
+                        Call DxfSheetMojiStart()
                         txt = Format(mh.KabeYoso(i, 6), ml.kfa)
                         PrintLine(iqa, ml.oif)
 
                         If mh.DxfCADType = 1 Then
-                            PrintLine(iqa, ikv + 2750 - Len(txt) * ilc / 4)
+                            PrintLine(iqa, DxfSheetLeft + 2750 - Len(txt) * DxfMojiHeight / 4)
                         Else
-                            PrintLine(iqa, ikv + 2750 - Len(txt) * ilc * ild / 4)
+                            PrintLine(iqa, DxfSheetLeft + 2750 - Len(txt) * DxfMojiHeight * DxfSheetScale / 4)
                         End If
 
                         PrintLine(iqa, ml.oig)
-                        PrintLine(iqa, ikw)
+                        PrintLine(iqa, DxfSheetY)
                         PrintLine(iqa, ml.oih)
-                        PrintLine(iqa, ilc)
+                        PrintLine(iqa, DxfMojiHeight)
                         PrintLine(iqa, ml.oii)
                         PrintLine(iqa, txt)
-                        Call tkr()
+                        Call DxfSheetMojiEnd()
 
-                        Call tkq()
+                        Call DxfSheetMojiStart()
                         num = mh.KabeYoso(i, 13)
                         txt = ml.oil & Format(num, ml.kfa)
                         PrintLine(iqa, ml.oif)
-                        PrintLine(iqa, ikv + 1900)
+                        PrintLine(iqa, DxfSheetLeft + 1900)
                         PrintLine(iqa, ml.oig)
-                        PrintLine(iqa, ikw - 600)
+                        PrintLine(iqa, DxfSheetY - 600)
                         PrintLine(iqa, ml.oih)
-                        PrintLine(iqa, ilc)
+                        PrintLine(iqa, DxfMojiHeight)
                         PrintLine(iqa, ml.oii)
                         PrintLine(iqa, txt)
-                        Call tkr()
+                        Call DxfSheetMojiEnd()
 
                     ElseIf mh.TokusyuKabeNkeisanChk = True And mh.KabeYoso(i, 8) > 5 And mh.Nchi50upChk = True Then
 
-                        Call tkq()
+                        Call DxfSheetMojiStart()
                         txt = Format(mh.KabeYoso(i, 6), ml.kfa)
                         PrintLine(iqa, ml.oif)
 
                         If mh.DxfCADType = 1 Then
-                            PrintLine(iqa, ikv + 2750 - Len(txt) * ilc / 4)
+                            PrintLine(iqa, DxfSheetLeft + 2750 - Len(txt) * DxfMojiHeight / 4)
                         Else
-                            PrintLine(iqa, ikv + 2750 - Len(txt) * ilc * ild / 4)
+                            PrintLine(iqa, DxfSheetLeft + 2750 - Len(txt) * DxfMojiHeight * DxfSheetScale / 4)
                         End If
 
                         PrintLine(iqa, ml.oig)
-                        PrintLine(iqa, ikw)
+                        PrintLine(iqa, DxfSheetY)
                         PrintLine(iqa, ml.oih)
-                        PrintLine(iqa, ilc)
+                        PrintLine(iqa, DxfMojiHeight)
                         PrintLine(iqa, ml.oii)
                         PrintLine(iqa, txt)
-                        Call tkr()
+                        Call DxfSheetMojiEnd()
 
-                        Call tkq()
+                        Call DxfSheetMojiStart()
                         num = mh.KabeYoso(i, 8)
                         txt = ml.oil & Format(num, ml.kfa)
                         PrintLine(iqa, ml.oif)
-                        PrintLine(iqa, ikv + 1900)
+                        PrintLine(iqa, DxfSheetLeft + 1900)
                         PrintLine(iqa, ml.oig)
-                        PrintLine(iqa, ikw - 600)
+                        PrintLine(iqa, DxfSheetY - 600)
                         PrintLine(iqa, ml.oih)
-                        PrintLine(iqa, ilc)
+                        PrintLine(iqa, DxfMojiHeight)
                         PrintLine(iqa, ml.oii)
                         PrintLine(iqa, txt)
-                        Call tkr()
+                        Call DxfSheetMojiEnd()
 
                     Else
 
-                        Call tkq()
+                        Call DxfSheetMojiStart()
                         txt = Format(mh.KabeYoso(i, 6), ml.kfa)
                         PrintLine(iqa, ml.oif)
 
                         If mh.DxfCADType = 1 Then
-                            PrintLine(iqa, ikv + 2750 - Len(txt) * ilc / 4)
+                            PrintLine(iqa, DxfSheetLeft + 2750 - Len(txt) * DxfMojiHeight / 4)
                         Else
-                            PrintLine(iqa, ikv + 2750 - Len(txt) * ilc * ild / 4)
+                            PrintLine(iqa, DxfSheetLeft + 2750 - Len(txt) * DxfMojiHeight * DxfSheetScale / 4)
                         End If
 
                         PrintLine(iqa, ml.oig)
-                        PrintLine(iqa, ikw)
+                        PrintLine(iqa, DxfSheetY)
                         PrintLine(iqa, ml.oih)
-                        PrintLine(iqa, ilc)
+                        PrintLine(iqa, DxfMojiHeight)
                         PrintLine(iqa, ml.oii)
                         PrintLine(iqa, txt)
-                        Call tkr()
+                        Call DxfSheetMojiEnd()
 
                     End If
                 End If
@@ -396,19 +396,19 @@ Partial Public Class maincad
             End If
 
             ' Names are skipped when empty, and amounts are skipped unless Val gives more than 0.
-            ' Either way the sub-line still moves down by ilg, so the row height is fixed.
+            ' Either way the sub-line still moves down by DxfListLineStep, so the row height is fixed.
             txt = mh.KabeYoso(i, 0)
             If txt <> "" Then
-                Call tkq()
+                Call DxfSheetMojiStart()
                 PrintLine(iqa, ml.oif)
-                PrintLine(iqa, ikv + 4500)
+                PrintLine(iqa, DxfSheetLeft + 4500)
                 PrintLine(iqa, ml.oig)
-                PrintLine(iqa, ikw)
+                PrintLine(iqa, DxfSheetY)
                 PrintLine(iqa, ml.oih)
-                PrintLine(iqa, ilc)
+                PrintLine(iqa, DxfMojiHeight)
                 PrintLine(iqa, ml.oii)
                 PrintLine(iqa, txt)
-                Call tkr()
+                Call DxfSheetMojiEnd()
 
             End If
             If Val(mh.KabeYoso(i, 3)) > 0 Then
@@ -420,38 +420,38 @@ Partial Public Class maincad
                     txt = txt & ml.oim & Format(Val(mh.KabeYoso(i, 10)), ml.kfa) & ml.lpw
                 End If
 
-                Call tkq()
+                Call DxfSheetMojiStart()
                 PrintLine(iqa, ml.oif)
 
                 If mh.DxfCADType = 1 Then
-                    PrintLine(iqa, ikv + 14250 - Len(txt) * ilc / 4)
+                    PrintLine(iqa, DxfSheetLeft + 14250 - Len(txt) * DxfMojiHeight / 4)
                 Else
-                    PrintLine(iqa, ikv + 14250 - Len(txt) * ilc * ild / 4)
+                    PrintLine(iqa, DxfSheetLeft + 14250 - Len(txt) * DxfMojiHeight * DxfSheetScale / 4)
                 End If
 
                 PrintLine(iqa, ml.oig)
-                PrintLine(iqa, ikw)
+                PrintLine(iqa, DxfSheetY)
                 PrintLine(iqa, ml.oih)
-                PrintLine(iqa, ilc)
+                PrintLine(iqa, DxfMojiHeight)
                 PrintLine(iqa, ml.oii)
                 PrintLine(iqa, txt)
-                Call tkr()
+                Call DxfSheetMojiEnd()
 
             End If
             ' Moves down to the second sub-line. This step runs even when that row has no values.
-            ikw = ikw - ilg
+            DxfSheetY = DxfSheetY - DxfListLineStep
             txt = mh.KabeYoso(i, 1)
             If txt <> "" Then
-                Call tkq()
+                Call DxfSheetMojiStart()
                 PrintLine(iqa, ml.oif)
-                PrintLine(iqa, ikv + 4500)
+                PrintLine(iqa, DxfSheetLeft + 4500)
                 PrintLine(iqa, ml.oig)
-                PrintLine(iqa, ikw)
+                PrintLine(iqa, DxfSheetY)
                 PrintLine(iqa, ml.oih)
-                PrintLine(iqa, ilc)
+                PrintLine(iqa, DxfMojiHeight)
                 PrintLine(iqa, ml.oii)
                 PrintLine(iqa, txt)
-                Call tkr()
+                Call DxfSheetMojiEnd()
 
             End If
 
@@ -462,38 +462,38 @@ Partial Public Class maincad
                     txt = txt & ml.oim & Format(Val(mh.KabeYoso(i, 11)), ml.kfa) & ml.lpw
                 End If
 
-                Call tkq()
+                Call DxfSheetMojiStart()
                 PrintLine(iqa, ml.oif)
 
                 If mh.DxfCADType = 1 Then
-                    PrintLine(iqa, ikv + 14250 - Len(txt) * ilc / 4)
+                    PrintLine(iqa, DxfSheetLeft + 14250 - Len(txt) * DxfMojiHeight / 4)
                 Else
-                    PrintLine(iqa, ikv + 14250 - Len(txt) * ilc * ild / 4)
+                    PrintLine(iqa, DxfSheetLeft + 14250 - Len(txt) * DxfMojiHeight * DxfSheetScale / 4)
                 End If
 
                 PrintLine(iqa, ml.oig)
-                PrintLine(iqa, ikw)
+                PrintLine(iqa, DxfSheetY)
                 PrintLine(iqa, ml.oih)
-                PrintLine(iqa, ilc)
+                PrintLine(iqa, DxfMojiHeight)
                 PrintLine(iqa, ml.oii)
                 PrintLine(iqa, txt)
-                Call tkr()
+                Call DxfSheetMojiEnd()
 
             End If
-            ikw = ikw - ilg
+            DxfSheetY = DxfSheetY - DxfListLineStep
             txt = mh.KabeYoso(i, 2)
 
             If txt <> "" Then
-                Call tkq()
+                Call DxfSheetMojiStart()
                 PrintLine(iqa, ml.oif)
-                PrintLine(iqa, ikv + 4500)
+                PrintLine(iqa, DxfSheetLeft + 4500)
                 PrintLine(iqa, ml.oig)
-                PrintLine(iqa, ikw)
+                PrintLine(iqa, DxfSheetY)
                 PrintLine(iqa, ml.oih)
-                PrintLine(iqa, ilc)
+                PrintLine(iqa, DxfMojiHeight)
                 PrintLine(iqa, ml.oii)
                 PrintLine(iqa, txt)
-                Call tkr()
+                Call DxfSheetMojiEnd()
 
             End If
 
@@ -503,39 +503,39 @@ Partial Public Class maincad
                 If Val(mh.KabeYoso(i, 9)) = 1 And Val(mh.KabeYoso(i, 12)) > 0 Then
                     txt = txt & ml.oim & Format(Val(mh.KabeYoso(i, 12)), ml.kfa) & ml.lpw
                 End If
-                Call tkq()
+                Call DxfSheetMojiStart()
                 PrintLine(iqa, ml.oif)
 
                 If mh.DxfCADType = 1 Then
-                    PrintLine(iqa, ikv + 14250 - Len(txt) * ilc / 4)
+                    PrintLine(iqa, DxfSheetLeft + 14250 - Len(txt) * DxfMojiHeight / 4)
                 Else
-                    PrintLine(iqa, ikv + 14250 - Len(txt) * ilc * ild / 4)
+                    PrintLine(iqa, DxfSheetLeft + 14250 - Len(txt) * DxfMojiHeight * DxfSheetScale / 4)
                 End If
 
                 PrintLine(iqa, ml.oig)
-                PrintLine(iqa, ikw)
+                PrintLine(iqa, DxfSheetY)
                 PrintLine(iqa, ml.oih)
-                PrintLine(iqa, ilc)
+                PrintLine(iqa, DxfMojiHeight)
                 PrintLine(iqa, ml.oii)
                 PrintLine(iqa, txt)
-                Call tkr()
+                Call DxfSheetMojiEnd()
 
             End If
             ' The last row gets no separator from tmc. The table's bottom edge is written directly
             ' after the loop instead.
             If i < 19 Then
 
-                ikw = ikw - 150
-                Call tks()
+                DxfSheetY = DxfSheetY - 150
+                Call DxfSheetDivider()
 
             End If
 
         Next i
 
-        ' Moves ikw to the bottom edge. Every grid line below ends at this value.
-        ikw = ikw - 150
+        ' Moves DxfSheetY to the bottom edge. Every grid line below ends at this value.
+        DxfSheetY = DxfSheetY - 150
 
-        ' Bottom edge, from ikv to ikv + 18100. Each line entity gives its start point after
+        ' Bottom edge, from DxfSheetLeft to DxfSheetLeft + 18100. Each line entity gives its start point after
         ' ml.oif and ml.oig and its end point after ml.oit and ml.oiu.
         PrintLine(iqa, ml.oin)
         PrintLine(iqa, ml.oio)
@@ -545,13 +545,13 @@ Partial Public Class maincad
         PrintLine(iqa, ml.oir)
         PrintLine(iqa, ml.ois)
         PrintLine(iqa, ml.oif)
-        PrintLine(iqa, ikv)
+        PrintLine(iqa, DxfSheetLeft)
         PrintLine(iqa, ml.oig)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ml.oit)
-        PrintLine(iqa, ikv + 18100)
+        PrintLine(iqa, DxfSheetLeft + 18100)
         PrintLine(iqa, ml.oiu)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ml.oiv)
         PrintLine(iqa, ml.oin)
         PrintLine(iqa, ml.oio)
@@ -560,16 +560,16 @@ Partial Public Class maincad
         PrintLine(iqa, ml.oiq)
         PrintLine(iqa, ml.oir)
         PrintLine(iqa, ml.ois)
-        ' The vertical lines run from ikx down to ikw, at offsets 0, 1500, 4000, 13000, 15500 and
+        ' The vertical lines run from DxfTableTop down to DxfSheetY, at offsets 0, 1500, 4000, 13000, 15500 and
         ' 18100. Moving a column means changing both its line and its text centre above.
         PrintLine(iqa, ml.oif)
-        PrintLine(iqa, ikv)
+        PrintLine(iqa, DxfSheetLeft)
         PrintLine(iqa, ml.oig)
-        PrintLine(iqa, ikx)
+        PrintLine(iqa, DxfTableTop)
         PrintLine(iqa, ml.oit)
-        PrintLine(iqa, ikv)
+        PrintLine(iqa, DxfSheetLeft)
         PrintLine(iqa, ml.oiu)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ml.oiv)
         PrintLine(iqa, ml.oin)
         PrintLine(iqa, ml.oio)
@@ -581,13 +581,13 @@ Partial Public Class maincad
         ' so any change of line style has to be made in both places.
         PrintLine(iqa, ml.oiw)
         PrintLine(iqa, ml.oif)
-        PrintLine(iqa, ikv + 1500)
+        PrintLine(iqa, DxfSheetLeft + 1500)
         PrintLine(iqa, ml.oig)
-        PrintLine(iqa, ikx)
+        PrintLine(iqa, DxfTableTop)
         PrintLine(iqa, ml.oit)
-        PrintLine(iqa, ikv + 1500)
+        PrintLine(iqa, DxfSheetLeft + 1500)
         PrintLine(iqa, ml.oiu)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ml.oiv)
         PrintLine(iqa, ml.oin)
         PrintLine(iqa, ml.oio)
@@ -597,13 +597,13 @@ Partial Public Class maincad
         PrintLine(iqa, ml.oir)
         PrintLine(iqa, ml.oiw)
         PrintLine(iqa, ml.oif)
-        PrintLine(iqa, ikv + 4000)
+        PrintLine(iqa, DxfSheetLeft + 4000)
         PrintLine(iqa, ml.oig)
-        PrintLine(iqa, ikx)
+        PrintLine(iqa, DxfTableTop)
         PrintLine(iqa, ml.oit)
-        PrintLine(iqa, ikv + 4000)
+        PrintLine(iqa, DxfSheetLeft + 4000)
         PrintLine(iqa, ml.oiu)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ml.oiv)
         PrintLine(iqa, ml.oin)
         PrintLine(iqa, ml.oio)
@@ -613,13 +613,13 @@ Partial Public Class maincad
         PrintLine(iqa, ml.oir)
         PrintLine(iqa, ml.oiw)
         PrintLine(iqa, ml.oif)
-        PrintLine(iqa, ikv + 13000)
+        PrintLine(iqa, DxfSheetLeft + 13000)
         PrintLine(iqa, ml.oig)
-        PrintLine(iqa, ikx)
+        PrintLine(iqa, DxfTableTop)
         PrintLine(iqa, ml.oit)
-        PrintLine(iqa, ikv + 13000)
+        PrintLine(iqa, DxfSheetLeft + 13000)
         PrintLine(iqa, ml.oiu)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ml.oiv)
         PrintLine(iqa, ml.oin)
         PrintLine(iqa, ml.oio)
@@ -629,13 +629,13 @@ Partial Public Class maincad
         PrintLine(iqa, ml.oir)
         PrintLine(iqa, ml.oiw)
         PrintLine(iqa, ml.oif)
-        PrintLine(iqa, ikv + 15500)
+        PrintLine(iqa, DxfSheetLeft + 15500)
         PrintLine(iqa, ml.oig)
-        PrintLine(iqa, ikx)
+        PrintLine(iqa, DxfTableTop)
         PrintLine(iqa, ml.oit)
-        PrintLine(iqa, ikv + 15500)
+        PrintLine(iqa, DxfSheetLeft + 15500)
         PrintLine(iqa, ml.oiu)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ml.oiv)
         PrintLine(iqa, ml.oin)
         PrintLine(iqa, ml.oio)
@@ -645,13 +645,13 @@ Partial Public Class maincad
         PrintLine(iqa, ml.oir)
         PrintLine(iqa, ml.ois)
         PrintLine(iqa, ml.oif)
-        PrintLine(iqa, ikv + 18100)
+        PrintLine(iqa, DxfSheetLeft + 18100)
         PrintLine(iqa, ml.oig)
-        PrintLine(iqa, ikx)
+        PrintLine(iqa, DxfTableTop)
         PrintLine(iqa, ml.oit)
-        PrintLine(iqa, ikv + 18100)
+        PrintLine(iqa, DxfSheetLeft + 18100)
         PrintLine(iqa, ml.oiu)
-        PrintLine(iqa, ikw)
+        PrintLine(iqa, DxfSheetY)
         PrintLine(iqa, ml.oiv)
 
     End Sub

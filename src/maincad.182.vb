@@ -15,7 +15,7 @@ Partial Public Class maincad
     ''' Clears only the current frame view's imported drawing data when the drawing is shown;
     ''' otherwise resets the whole project. Both paths ask first.
     ''' </summary>
-    Private Sub tmk()
+    Private Sub ConfirmNewProjectOrDxfClear()
         Dim FileExitChk As String = ""      '2016/12/06
         ' Returns without asking when the current view has no imported data or is neither frame
         ' view 1 nor 2.
@@ -39,7 +39,7 @@ Partial Public Class maincad
             ElseIf ma.mh.JikuHyoji = 2 Then
                 ma.mh.DxfDataYcount = 0
             End If
-            tcs()
+            RedrawRitumenView()
         Else
             If MessageBox.Show(ma.ml.oie(), ma.ml.ғ(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then Exit Sub
             Panel床選択.Visible = False
@@ -82,6 +82,6 @@ Partial Public Class maincad
     ''' Also runs on every key press in the text box.
     ''' </summary>
     Private Sub Button属性移動設定_Click(sender As Object, e As EventArgs) Handles Button属性移動設定.Click
-        tml()
+        MoveByTypedOffset()
     End Sub
 End Class

@@ -1,10 +1,10 @@
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
-    Private iox As Integer
-    Private iow As Boolean
+    Private MovedKabeDirection As Integer
+    Private DedupAfterMove As Boolean
 
     '移動
-    Private Sub tml()
+    Private Sub MoveByTypedOffset()
         Dim josei As Single
         Dim i As Integer
         Dim ii As Integer
@@ -14,30 +14,30 @@ Partial Public Class maincad
         Dim zahyoX As Object
         Dim zahyoY As Object
 
-        ' imq and imr are form-level, so they keep the truncated offset after this routine
+        ' ClickX and ClickY are form-level, so they keep the truncated offset after this routine
         ' returns.
-        imq = 0 '計算用
-        imr = 0 '計算用
+        ClickX = 0 '計算用
+        ClickY = 0 '計算用
         zahyoX = 0
         zahyoY = 0
 
         ' Fix truncates toward zero at one decimal rather than rounding, so 12.37 gives 12.3 and
         ' -12.37 gives -12.3. Val reads a blank or non-numeric box as 0, so an empty box means
         ' nothing on that axis.
-        imq = Fix(Val(Text属性移動Ｘ.Text) * 10) / 10 '人力移動値Ｘ
-        imr = Fix(Val(Text属性移動Ｙ.Text) * 10) / 10 '人力移動値Ｙ
+        ClickX = Fix(Val(Text属性移動Ｘ.Text) * 10) / 10 '人力移動値Ｘ
+        ClickY = Fix(Val(Text属性移動Ｙ.Text) * 10) / 10 '人力移動値Ｙ
         ' The typed coordinates are used only where exactly one candidate is matched in the
         ' selection branches; every other branch ignores them.
         zahyoX = Fix(Val(Text属性移動座標Ｘ.Text) * 10) / 10 '入力移動座標値Ｘ
         zahyoY = Fix(Val(Text属性移動座標Ｙ.Text) * 10) / 10 '入力移動座標値Ｙ
 
-        ' When all four values are zero the routine returns before tmy() and before any data or UI
+        ' When all four values are zero the routine returns before SaveUndoSnapshot() and before any data or UI
         ' change, and the move panel stays open. A typed 0.04 truncates to 0 and counts as zero
         ' here.
-        If imq = 0 And imr = 0 And zahyoX = 0 And zahyoY = 0 Then
+        If ClickX = 0 And ClickY = 0 And zahyoX = 0 And zahyoY = 0 Then
             Exit Sub
         End If
-        tmy()
+        SaveUndoSnapshot()
 
         ' All WorkStyle 110 cases are tested first, so the line and wall branches are reached only
         ' for other styles. Any combination not listed falls to the final copy branch.
@@ -60,14 +60,14 @@ Partial Public Class maincad
                             ' the endpoint is placed at the typed coordinates plus the offset:
                             ' coordinates (100, 200) with offset (5, 0) give (105, 200).
                             If mh.CadData(ii, 8) = mh.Kaisu And (mh.CadData(ii, 0) = 5 Or mh.CadData(ii, 0) = 500) And mh.CadData(ii, 7) = 5 And mh.SankakuData(1, 1) - 1 <= Val(mh.CadData(ii, 1)) And mh.SankakuData(1, 1) + 1 >= Val(mh.CadData(ii, 1)) And mh.SankakuData(1, 2) - 1 <= Val(mh.CadData(ii, 2)) And mh.SankakuData(1, 2) + 1 >= Val(mh.CadData(ii, 2)) Then '2点の時
-                                mh.CadData(ii, 1) = zahyoX + imq
-                                mh.CadData(ii, 2) = zahyoY + imr
+                                mh.CadData(ii, 1) = zahyoX + ClickX
+                                mh.CadData(ii, 2) = zahyoY + ClickY
                                 ' iit only records that at least one type 500 row was touched, so
                                 ' UpdateTakakuYukaData() runs once after all loops.
                                 If mh.CadData(ii, 0) = 500 Then iit = 1
                             ElseIf mh.CadData(ii, 8) = mh.Kaisu And (mh.CadData(ii, 0) = 5 Or mh.CadData(ii, 0) = 500) And mh.CadData(ii, 7) = 5 And mh.SankakuData(1, 1) - 1 <= Val(mh.CadData(ii, 3)) And mh.SankakuData(1, 1) + 1 >= Val(mh.CadData(ii, 3)) And mh.SankakuData(1, 2) - 1 <= Val(mh.CadData(ii, 4)) And mh.SankakuData(1, 2) + 1 >= Val(mh.CadData(ii, 4)) Then
-                                mh.CadData(ii, 3) = zahyoX + imq
-                                mh.CadData(ii, 4) = zahyoY + imr
+                                mh.CadData(ii, 3) = zahyoX + ClickX
+                                mh.CadData(ii, 4) = zahyoY + ClickY
                                 If mh.CadData(ii, 0) = 500 Then iit = 1
                             End If
                         Next
@@ -75,12 +75,12 @@ Partial Public Class maincad
                         For ii = 1 To mh.LineCount
 
                             If mh.CadData(ii, 8) = mh.Kaisu And (mh.CadData(ii, 0) = 5 Or mh.CadData(ii, 0) = 500 Or (補助線表示ToolStripMenuItem.Checked = True And mh.CadData(ii, 0) = 1)) And mh.SankakuData(1, 1) - 1 <= Val(mh.CadData(ii, 1)) And mh.SankakuData(1, 1) + 1 >= Val(mh.CadData(ii, 1)) And mh.SankakuData(1, 2) - 1 <= Val(mh.CadData(ii, 2)) And mh.SankakuData(1, 2) + 1 >= Val(mh.CadData(ii, 2)) Then
-                                mh.CadData(ii, 1) = zahyoX + imq
-                                mh.CadData(ii, 2) = zahyoY + imr
+                                mh.CadData(ii, 1) = zahyoX + ClickX
+                                mh.CadData(ii, 2) = zahyoY + ClickY
                                 If mh.CadData(ii, 0) = 500 Then iit = 1
                             ElseIf mh.CadData(ii, 8) = mh.Kaisu And (mh.CadData(ii, 0) = 5 Or mh.CadData(ii, 0) = 500 Or (補助線表示ToolStripMenuItem.Checked = True And mh.CadData(ii, 0) = 1)) And mh.SankakuData(1, 1) - 1 <= Val(mh.CadData(ii, 3)) And mh.SankakuData(1, 1) + 1 >= Val(mh.CadData(ii, 3)) And mh.SankakuData(1, 2) - 1 <= Val(mh.CadData(ii, 4)) And mh.SankakuData(1, 2) + 1 >= Val(mh.CadData(ii, 4)) Then
-                                mh.CadData(ii, 3) = zahyoX + imq
-                                mh.CadData(ii, 4) = zahyoY + imr
+                                mh.CadData(ii, 3) = zahyoX + ClickX
+                                mh.CadData(ii, 4) = zahyoY + ClickY
                                 If mh.CadData(ii, 0) = 500 Then iit = 1
                             End If
                         Next
@@ -98,13 +98,13 @@ Partial Public Class maincad
                                     ' and each matched endpoint is shifted by the offset alone.
                                     ' For example, (100, 200) with offset (5, -10) becomes (105,
                                     ' 190).
-                                    mh.CadData(ii, 1) = mh.CadData(ii, 1) + imq
-                                    mh.CadData(ii, 2) = mh.CadData(ii, 2) + imr
+                                    mh.CadData(ii, 1) = mh.CadData(ii, 1) + ClickX
+                                    mh.CadData(ii, 2) = mh.CadData(ii, 2) + ClickY
                                     iim = 1
                                     If mh.CadData(ii, 0) = 500 Then iit = 1
                                 ElseIf iiw = 0 And mh.CadData(ii, 8) = mh.Kaisu And (mh.CadData(ii, 0) = 5 Or mh.CadData(ii, 0) = 500) And mh.CadData(ii, 7) = 5 And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 4)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 4)) Then
-                                    mh.CadData(ii, 3) = mh.CadData(ii, 3) + imq
-                                    mh.CadData(ii, 4) = mh.CadData(ii, 4) + imr
+                                    mh.CadData(ii, 3) = mh.CadData(ii, 3) + ClickX
+                                    mh.CadData(ii, 4) = mh.CadData(ii, 4) + ClickY
                                     iiw = 1
                                     If mh.CadData(ii, 0) = 500 Then iit = 1
                                 End If
@@ -116,13 +116,13 @@ Partial Public Class maincad
                             iiw = 0
                             For i = 1 To mh.SankakuDataCount
                                 If iim = 0 And mh.CadData(ii, 8) = mh.Kaisu And (mh.CadData(ii, 0) = 5 Or mh.CadData(ii, 0) = 500 Or (補助線表示ToolStripMenuItem.Checked = True And mh.CadData(ii, 0) = 1)) And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 2)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 2)) Then
-                                    mh.CadData(ii, 1) = mh.CadData(ii, 1) + imq
-                                    mh.CadData(ii, 2) = mh.CadData(ii, 2) + imr
+                                    mh.CadData(ii, 1) = mh.CadData(ii, 1) + ClickX
+                                    mh.CadData(ii, 2) = mh.CadData(ii, 2) + ClickY
                                     iim = 1
                                     If mh.CadData(ii, 0) = 500 Then iit = 1
                                 ElseIf iiw = 0 And mh.CadData(ii, 8) = mh.Kaisu And (mh.CadData(ii, 0) = 5 Or mh.CadData(ii, 0) = 500 Or (補助線表示ToolStripMenuItem.Checked = True And mh.CadData(ii, 0) = 1)) And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 4)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 4)) Then
-                                    mh.CadData(ii, 3) = mh.CadData(ii, 3) + imq
-                                    mh.CadData(ii, 4) = mh.CadData(ii, 4) + imr
+                                    mh.CadData(ii, 3) = mh.CadData(ii, 3) + ClickX
+                                    mh.CadData(ii, 4) = mh.CadData(ii, 4) + ClickY
                                     iiw = 1
                                     If mh.CadData(ii, 0) = 500 Then iit = 1
                                 End If
@@ -158,11 +158,11 @@ Partial Public Class maincad
                             If mh.CadData(ii, 8) = mh.Kaisu And mh.CadData(ii, 0) = 14 And mh.CadData(ii, 6) = mh.YukaKukakuHoko And mh.CadData(ii, 7) = 5 Then
 
                                 If mh.SankakuData(1, 1) - 1 <= Val(mh.CadData(ii, 1)) And mh.SankakuData(1, 1) + 1 >= Val(mh.CadData(ii, 1)) And mh.SankakuData(1, 2) - 1 <= Val(mh.CadData(ii, 2)) And mh.SankakuData(1, 2) + 1 >= Val(mh.CadData(ii, 2)) Then
-                                    mh.CadData(ii, 1) = zahyoX + imq
-                                    mh.CadData(ii, 2) = zahyoY + imr
+                                    mh.CadData(ii, 1) = zahyoX + ClickX
+                                    mh.CadData(ii, 2) = zahyoY + ClickY
                                 ElseIf mh.SankakuData(1, 1) - 1 <= Val(mh.CadData(ii, 3)) And mh.SankakuData(1, 1) + 1 >= Val(mh.CadData(ii, 3)) And mh.SankakuData(1, 2) - 1 <= Val(mh.CadData(ii, 4)) And mh.SankakuData(1, 2) + 1 >= Val(mh.CadData(ii, 4)) Then
-                                    mh.CadData(ii, 3) = zahyoX + imq
-                                    mh.CadData(ii, 4) = zahyoY + imr
+                                    mh.CadData(ii, 3) = zahyoX + ClickX
+                                    mh.CadData(ii, 4) = zahyoY + ClickY
                                 End If
 
                             End If
@@ -177,12 +177,12 @@ Partial Public Class maincad
                                 If mh.CadData(ii, 8) = mh.Kaisu And mh.CadData(ii, 0) = 14 And mh.CadData(ii, 6) = mh.YukaKukakuHoko And mh.CadData(ii, 7) = 5 Then
 
                                     If iim = 0 And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 2)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 2)) Then
-                                        mh.CadData(ii, 1) = mh.CadData(ii, 1) + imq
-                                        mh.CadData(ii, 2) = mh.CadData(ii, 2) + imr
+                                        mh.CadData(ii, 1) = mh.CadData(ii, 1) + ClickX
+                                        mh.CadData(ii, 2) = mh.CadData(ii, 2) + ClickY
                                         iim = 1
                                     ElseIf iiw = 0 And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 4)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 4)) Then
-                                        mh.CadData(ii, 3) = mh.CadData(ii, 3) + imq
-                                        mh.CadData(ii, 4) = mh.CadData(ii, 4) + imr
+                                        mh.CadData(ii, 3) = mh.CadData(ii, 3) + ClickX
+                                        mh.CadData(ii, 4) = mh.CadData(ii, 4) + ClickY
                                         iiw = 1
                                     End If
 
@@ -194,10 +194,10 @@ Partial Public Class maincad
                     End If
 
 
-                    ' After a move in selected mode, tjc() runs and the selection flag and ipj are
+                    ' After a move in selected mode, ClearSelectionMarks() runs and the selection flag and ipj are
                     ' cleared. The next call therefore takes the unselected path until the flag is
                     ' set again.
-                    Call tjc()
+                    Call ClearSelectionMarks()
                     mh.SentakuZumiChk = False
                     ipj = 0
 
@@ -210,11 +210,11 @@ Partial Public Class maincad
                             If mh.CadData(ii, 8) = mh.Kaisu And mh.CadData(ii, 0) = 14 And mh.CadData(ii, 6) = mh.YukaKukakuHoko Then
 
                                 If mh.SankakuData(1, 1) - 1 <= Val(mh.CadData(ii, 1)) And mh.SankakuData(1, 1) + 1 >= Val(mh.CadData(ii, 1)) And mh.SankakuData(1, 2) - 1 <= Val(mh.CadData(ii, 2)) And mh.SankakuData(1, 2) + 1 >= Val(mh.CadData(ii, 2)) Then
-                                    mh.CadData(ii, 1) = zahyoX + imq
-                                    mh.CadData(ii, 2) = zahyoY + imr
+                                    mh.CadData(ii, 1) = zahyoX + ClickX
+                                    mh.CadData(ii, 2) = zahyoY + ClickY
                                 ElseIf mh.SankakuData(1, 1) - 1 <= Val(mh.CadData(ii, 3)) And mh.SankakuData(1, 1) + 1 >= Val(mh.CadData(ii, 3)) And mh.SankakuData(1, 2) - 1 <= Val(mh.CadData(ii, 4)) And mh.SankakuData(1, 2) + 1 >= Val(mh.CadData(ii, 4)) Then
-                                    mh.CadData(ii, 3) = zahyoX + imq
-                                    mh.CadData(ii, 4) = zahyoY + imr
+                                    mh.CadData(ii, 3) = zahyoX + ClickX
+                                    mh.CadData(ii, 4) = zahyoY + ClickY
                                 End If
 
                             End If
@@ -229,12 +229,12 @@ Partial Public Class maincad
                                 If mh.CadData(ii, 8) = mh.Kaisu And mh.CadData(ii, 0) = 14 And mh.CadData(ii, 6) = mh.YukaKukakuHoko Then
 
                                     If iim = 0 And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 2)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 2)) Then
-                                        mh.CadData(ii, 1) = mh.CadData(ii, 1) + imq
-                                        mh.CadData(ii, 2) = mh.CadData(ii, 2) + imr
+                                        mh.CadData(ii, 1) = mh.CadData(ii, 1) + ClickX
+                                        mh.CadData(ii, 2) = mh.CadData(ii, 2) + ClickY
                                         iim = 1
                                     ElseIf iiw = 0 And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 4)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 4)) Then
-                                        mh.CadData(ii, 3) = mh.CadData(ii, 3) + imq
-                                        mh.CadData(ii, 4) = mh.CadData(ii, 4) + imr
+                                        mh.CadData(ii, 3) = mh.CadData(ii, 3) + ClickX
+                                        mh.CadData(ii, 4) = mh.CadData(ii, 4) + ClickY
                                         iiw = 1
                                     End If
 
@@ -261,11 +261,11 @@ Partial Public Class maincad
                     For ii = 1 To mh.LineCount
 
                         If mh.CadData(ii, 8) = mh.Kaisu And (mh.CadData(ii, 0) = 4 Or (補助線表示ToolStripMenuItem.Checked = True And mh.CadData(ii, 0) = 1)) And mh.SankakuData(1, 1) - 1 <= Val(mh.CadData(ii, 1)) And mh.SankakuData(1, 1) + 1 >= Val(mh.CadData(ii, 1)) And mh.SankakuData(1, 2) - 1 <= Val(mh.CadData(ii, 2)) And mh.SankakuData(1, 2) + 1 >= Val(mh.CadData(ii, 2)) Then
-                            mh.CadData(ii, 1) = zahyoX + imq
-                            mh.CadData(ii, 2) = zahyoY + imr
+                            mh.CadData(ii, 1) = zahyoX + ClickX
+                            mh.CadData(ii, 2) = zahyoY + ClickY
                         ElseIf mh.CadData(ii, 8) = mh.Kaisu And (mh.CadData(ii, 0) = 4 Or (補助線表示ToolStripMenuItem.Checked = True And mh.CadData(ii, 0) = 1)) And mh.SankakuData(1, 1) - 1 <= Val(mh.CadData(ii, 3)) And mh.SankakuData(1, 1) + 1 >= Val(mh.CadData(ii, 3)) And mh.SankakuData(1, 2) - 1 <= Val(mh.CadData(ii, 4)) And mh.SankakuData(1, 2) + 1 >= Val(mh.CadData(ii, 4)) Then
-                            mh.CadData(ii, 3) = zahyoX + imq
-                            mh.CadData(ii, 4) = zahyoY + imr
+                            mh.CadData(ii, 3) = zahyoX + ClickX
+                            mh.CadData(ii, 4) = zahyoY + ClickY
                         End If
                         ' Column 12 is recomputed for every type 4 row on any floor, moved or not,
                         ' so it always matches the endpoints. It is 1 when both Y are equal, 2
@@ -291,12 +291,12 @@ Partial Public Class maincad
                         For i = 1 To mh.SankakuDataCount
 
                             If iim = 0 And mh.CadData(ii, 8) = mh.Kaisu And (mh.CadData(ii, 0) = 4 Or (補助線表示ToolStripMenuItem.Checked = True And mh.CadData(ii, 0) = 1)) And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 2)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 2)) Then
-                                mh.CadData(ii, 1) = mh.CadData(ii, 1) + imq
-                                mh.CadData(ii, 2) = mh.CadData(ii, 2) + imr
+                                mh.CadData(ii, 1) = mh.CadData(ii, 1) + ClickX
+                                mh.CadData(ii, 2) = mh.CadData(ii, 2) + ClickY
                                 iim = 1
                             ElseIf iiw = 0 And mh.CadData(ii, 8) = mh.Kaisu And (mh.CadData(ii, 0) = 4 Or (補助線表示ToolStripMenuItem.Checked = True And mh.CadData(ii, 0) = 1)) And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 4)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 4)) Then
-                                mh.CadData(ii, 3) = mh.CadData(ii, 3) + imq
-                                mh.CadData(ii, 4) = mh.CadData(ii, 4) + imr
+                                mh.CadData(ii, 3) = mh.CadData(ii, 3) + ClickX
+                                mh.CadData(ii, 4) = mh.CadData(ii, 4) + ClickY
                                 iiw = 1
                             End If
                             If mh.CadData(ii, 0) = 4 Then
@@ -330,11 +330,11 @@ Partial Public Class maincad
                     For ii = 1 To mh.LineCount
 
                         If mh.CadData(ii, 8) = mh.Kaisu And (mh.CadData(ii, 0) = 41 Or (補助線表示ToolStripMenuItem.Checked = True And mh.CadData(ii, 0) = 1)) And mh.SankakuData(1, 1) - 1 <= Val(mh.CadData(ii, 1)) And mh.SankakuData(1, 1) + 1 >= Val(mh.CadData(ii, 1)) And mh.SankakuData(1, 2) - 1 <= Val(mh.CadData(ii, 2)) And mh.SankakuData(1, 2) + 1 >= Val(mh.CadData(ii, 2)) Then
-                            mh.CadData(ii, 1) = zahyoX + imq
-                            mh.CadData(ii, 2) = zahyoY + imr
+                            mh.CadData(ii, 1) = zahyoX + ClickX
+                            mh.CadData(ii, 2) = zahyoY + ClickY
                         ElseIf mh.CadData(ii, 8) = mh.Kaisu And (mh.CadData(ii, 0) = 41 Or (補助線表示ToolStripMenuItem.Checked = True And mh.CadData(ii, 0) = 1)) And mh.SankakuData(1, 1) - 1 <= Val(mh.CadData(ii, 3)) And mh.SankakuData(1, 1) + 1 >= Val(mh.CadData(ii, 3)) And mh.SankakuData(1, 2) - 1 <= Val(mh.CadData(ii, 4)) And mh.SankakuData(1, 2) + 1 >= Val(mh.CadData(ii, 4)) Then
-                            mh.CadData(ii, 3) = zahyoX + imq
-                            mh.CadData(ii, 4) = zahyoY + imr
+                            mh.CadData(ii, 3) = zahyoX + ClickX
+                            mh.CadData(ii, 4) = zahyoY + ClickY
                         End If
                         ' This is the same recompute for type 41 rows, on every floor and whether
                         ' moved or not.
@@ -358,12 +358,12 @@ Partial Public Class maincad
                         For i = 1 To mh.SankakuDataCount
 
                             If iim = 0 And mh.CadData(ii, 8) = mh.Kaisu And (mh.CadData(ii, 0) = 41 Or (補助線表示ToolStripMenuItem.Checked = True And mh.CadData(ii, 0) = 1)) And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 2)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 2)) Then
-                                mh.CadData(ii, 1) = mh.CadData(ii, 1) + imq
-                                mh.CadData(ii, 2) = mh.CadData(ii, 2) + imr
+                                mh.CadData(ii, 1) = mh.CadData(ii, 1) + ClickX
+                                mh.CadData(ii, 2) = mh.CadData(ii, 2) + ClickY
                                 iim = 1
                             ElseIf iiw = 0 And mh.CadData(ii, 8) = mh.Kaisu And (mh.CadData(ii, 0) = 41 Or (補助線表示ToolStripMenuItem.Checked = True And mh.CadData(ii, 0) = 1)) And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 4)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 4)) Then
-                                mh.CadData(ii, 3) = mh.CadData(ii, 3) + imq
-                                mh.CadData(ii, 4) = mh.CadData(ii, 4) + imr
+                                mh.CadData(ii, 3) = mh.CadData(ii, 3) + ClickX
+                                mh.CadData(ii, 4) = mh.CadData(ii, 4) + ClickY
                                 iiw = 1
                             End If
                             If mh.CadData(ii, 0) = 41 Then
@@ -400,11 +400,11 @@ Partial Public Class maincad
                     For ii = 1 To mh.LineCount
 
                         If mh.CadData(ii, 8) = mh.Kaisu And ((補助線表示ToolStripMenuItem.Checked = True And mh.CadData(ii, 0) = 1) Or mh.CadData(ii, 0) = 13) And mh.SankakuData(1, 1) - 1 <= Val(mh.CadData(ii, 1)) And mh.SankakuData(1, 1) + 1 >= Val(mh.CadData(ii, 1)) And mh.SankakuData(1, 2) - 1 <= Val(mh.CadData(ii, 2)) And mh.SankakuData(1, 2) + 1 >= Val(mh.CadData(ii, 2)) Then
-                            mh.CadData(ii, 1) = zahyoX + imq
-                            mh.CadData(ii, 2) = zahyoY + imr
+                            mh.CadData(ii, 1) = zahyoX + ClickX
+                            mh.CadData(ii, 2) = zahyoY + ClickY
                         ElseIf mh.CadData(ii, 8) = mh.Kaisu And ((補助線表示ToolStripMenuItem.Checked = True And mh.CadData(ii, 0) = 1) Or mh.CadData(ii, 0) = 13) And mh.SankakuData(1, 1) - 1 <= Val(mh.CadData(ii, 3)) And mh.SankakuData(1, 1) + 1 >= Val(mh.CadData(ii, 3)) And mh.SankakuData(1, 2) - 1 <= Val(mh.CadData(ii, 4)) And mh.SankakuData(1, 2) + 1 >= Val(mh.CadData(ii, 4)) Then
-                            mh.CadData(ii, 3) = zahyoX + imq
-                            mh.CadData(ii, 4) = zahyoY + imr
+                            mh.CadData(ii, 3) = zahyoX + ClickX
+                            mh.CadData(ii, 4) = zahyoY + ClickY
                         End If
 
                     Next
@@ -415,12 +415,12 @@ Partial Public Class maincad
                         For i = 1 To mh.SankakuDataCount
 
                             If iim = 0 And mh.CadData(ii, 8) = mh.Kaisu And ((補助線表示ToolStripMenuItem.Checked = True And mh.CadData(ii, 0) = 1) Or mh.CadData(ii, 0) = 13) And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 2)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 2)) Then
-                                mh.CadData(ii, 1) = mh.CadData(ii, 1) + imq
-                                mh.CadData(ii, 2) = mh.CadData(ii, 2) + imr
+                                mh.CadData(ii, 1) = mh.CadData(ii, 1) + ClickX
+                                mh.CadData(ii, 2) = mh.CadData(ii, 2) + ClickY
                                 iim = 1
                             ElseIf iiw = 0 And mh.CadData(ii, 8) = mh.Kaisu And ((補助線表示ToolStripMenuItem.Checked = True And mh.CadData(ii, 0) = 1) Or mh.CadData(ii, 0) = 13) And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 4)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 4)) Then
-                                mh.CadData(ii, 3) = mh.CadData(ii, 3) + imq
-                                mh.CadData(ii, 4) = mh.CadData(ii, 4) + imr
+                                mh.CadData(ii, 3) = mh.CadData(ii, 3) + ClickX
+                                mh.CadData(ii, 4) = mh.CadData(ii, 4) + ClickY
                                 iiw = 1
                             End If
 
@@ -449,11 +449,11 @@ Partial Public Class maincad
                             ' 補助線表示ToolStripMenuItem is checked.
                             If mh.CadData(ii, 8) = mh.Kaisu And mh.CadData(ii, 0) = 13 And mh.CadData(ii, 7) = 5 Then
                                 If mh.SankakuData(1, 1) - 1 <= Val(mh.CadData(ii, 1)) And mh.SankakuData(1, 1) + 1 >= Val(mh.CadData(ii, 1)) And mh.SankakuData(1, 2) - 1 <= Val(mh.CadData(ii, 2)) And mh.SankakuData(1, 2) + 1 >= Val(mh.CadData(ii, 2)) Then
-                                    mh.CadData(ii, 1) = zahyoX + imq
-                                    mh.CadData(ii, 2) = zahyoY + imr
+                                    mh.CadData(ii, 1) = zahyoX + ClickX
+                                    mh.CadData(ii, 2) = zahyoY + ClickY
                                 ElseIf mh.SankakuData(1, 1) - 1 <= Val(mh.CadData(ii, 3)) And mh.SankakuData(1, 1) + 1 >= Val(mh.CadData(ii, 3)) And mh.SankakuData(1, 2) - 1 <= Val(mh.CadData(ii, 4)) And mh.SankakuData(1, 2) + 1 >= Val(mh.CadData(ii, 4)) Then
-                                    mh.CadData(ii, 3) = zahyoX + imq
-                                    mh.CadData(ii, 4) = zahyoY + imr
+                                    mh.CadData(ii, 3) = zahyoX + ClickX
+                                    mh.CadData(ii, 4) = zahyoY + ClickY
                                 End If
                             End If
                         Next
@@ -465,12 +465,12 @@ Partial Public Class maincad
 
                                 If mh.CadData(ii, 8) = mh.Kaisu And mh.CadData(ii, 0) = 13 And mh.CadData(ii, 7) = 5 Then
                                     If iim = 0 And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 2)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 2)) Then
-                                        mh.CadData(ii, 1) = mh.CadData(ii, 1) + imq
-                                        mh.CadData(ii, 2) = mh.CadData(ii, 2) + imr
+                                        mh.CadData(ii, 1) = mh.CadData(ii, 1) + ClickX
+                                        mh.CadData(ii, 2) = mh.CadData(ii, 2) + ClickY
                                         iim = 1
                                     ElseIf iiw = 0 And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 4)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 4)) Then
-                                        mh.CadData(ii, 3) = mh.CadData(ii, 3) + imq
-                                        mh.CadData(ii, 4) = mh.CadData(ii, 4) + imr
+                                        mh.CadData(ii, 3) = mh.CadData(ii, 3) + ClickX
+                                        mh.CadData(ii, 4) = mh.CadData(ii, 4) + ClickY
                                         iiw = 1
                                     End If
 
@@ -481,7 +481,7 @@ Partial Public Class maincad
 
                     End If
 
-                    Call tjc()
+                    Call ClearSelectionMarks()
                     mh.SentakuZumiChk = False
                     ipj = 0
 
@@ -491,12 +491,12 @@ Partial Public Class maincad
                         For ii = 1 To mh.LineCount
 
                             If mh.CadData(ii, 8) = mh.Kaisu And ((補助線表示ToolStripMenuItem.Checked = True And mh.CadData(ii, 0) = 1) Or mh.CadData(ii, 0) = 13) And mh.SankakuData(1, 1) - 1 <= Val(mh.CadData(ii, 1)) And mh.SankakuData(1, 1) + 1 >= Val(mh.CadData(ii, 1)) And mh.SankakuData(1, 2) - 1 <= Val(mh.CadData(ii, 2)) And mh.SankakuData(1, 2) + 1 >= Val(mh.CadData(ii, 2)) Then
-                                mh.CadData(ii, 1) = zahyoX + imq
-                                mh.CadData(ii, 2) = zahyoY + imr
+                                mh.CadData(ii, 1) = zahyoX + ClickX
+                                mh.CadData(ii, 2) = zahyoY + ClickY
 
                             ElseIf mh.CadData(ii, 8) = mh.Kaisu And ((補助線表示ToolStripMenuItem.Checked = True And mh.CadData(ii, 0) = 1) Or mh.CadData(ii, 0) = 13) And mh.SankakuData(1, 1) - 1 <= Val(mh.CadData(ii, 3)) And mh.SankakuData(1, 1) + 1 >= Val(mh.CadData(ii, 3)) And mh.SankakuData(1, 2) - 1 <= Val(mh.CadData(ii, 4)) And mh.SankakuData(1, 2) + 1 >= Val(mh.CadData(ii, 4)) Then
-                                mh.CadData(ii, 3) = zahyoX + imq
-                                mh.CadData(ii, 4) = zahyoY + imr
+                                mh.CadData(ii, 3) = zahyoX + ClickX
+                                mh.CadData(ii, 4) = zahyoY + ClickY
                             End If
 
                         Next
@@ -507,13 +507,13 @@ Partial Public Class maincad
                             For i = 1 To mh.SankakuDataCount
 
                                 If iim = 0 And mh.CadData(ii, 8) = mh.Kaisu And ((補助線表示ToolStripMenuItem.Checked = True And mh.CadData(ii, 0) = 1) Or mh.CadData(ii, 0) = 13) And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 1)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 2)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 2)) Then
-                                    mh.CadData(ii, 1) = mh.CadData(ii, 1) + imq
-                                    mh.CadData(ii, 2) = mh.CadData(ii, 2) + imr
+                                    mh.CadData(ii, 1) = mh.CadData(ii, 1) + ClickX
+                                    mh.CadData(ii, 2) = mh.CadData(ii, 2) + ClickY
                                     iim = 1
 
                                 ElseIf iiw = 0 And mh.CadData(ii, 8) = mh.Kaisu And ((補助線表示ToolStripMenuItem.Checked = True And mh.CadData(ii, 0) = 1) Or mh.CadData(ii, 0) = 13) And mh.SankakuData(i, 1) - 1 <= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 1) + 1 >= Val(mh.CadData(ii, 3)) And mh.SankakuData(i, 2) - 1 <= Val(mh.CadData(ii, 4)) And mh.SankakuData(i, 2) + 1 >= Val(mh.CadData(ii, 4)) Then
-                                    mh.CadData(ii, 3) = mh.CadData(ii, 3) + imq
-                                    mh.CadData(ii, 4) = mh.CadData(ii, 4) + imr
+                                    mh.CadData(ii, 3) = mh.CadData(ii, 3) + ClickX
+                                    mh.CadData(ii, 4) = mh.CadData(ii, 4) + ClickY
                                     iiw = 1
                                 End If
 
@@ -547,13 +547,13 @@ Partial Public Class maincad
                                 ' separately, so both points of one area row can move on the same
                                 ' call.
                                 If iim = 0 And mh.SankakuData(1, 1) - 1 <= Val(mh.MensekiData(ii, 1)) And mh.SankakuData(1, 1) + 1 >= Val(mh.MensekiData(ii, 1)) And mh.SankakuData(1, 2) - 1 <= Val(mh.MensekiData(ii, 2)) And mh.SankakuData(1, 2) + 1 >= Val(mh.MensekiData(ii, 2)) Then
-                                    mh.MensekiData(ii, 1) = zahyoX + imq
-                                    mh.MensekiData(ii, 2) = zahyoY + imr
+                                    mh.MensekiData(ii, 1) = zahyoX + ClickX
+                                    mh.MensekiData(ii, 2) = zahyoY + ClickY
                                     iim = 1
                                 End If
                                 If iiw = 0 And mh.SankakuData(1, 1) - 1 <= Val(mh.MensekiData(ii, 4)) And mh.SankakuData(1, 1) + 1 >= Val(mh.MensekiData(ii, 4)) And mh.SankakuData(1, 2) - 1 <= Val(mh.MensekiData(ii, 5)) And mh.SankakuData(1, 2) + 1 >= Val(mh.MensekiData(ii, 5)) Then
-                                    mh.MensekiData(ii, 4) = zahyoX + imq
-                                    mh.MensekiData(ii, 5) = zahyoY + imr
+                                    mh.MensekiData(ii, 4) = zahyoX + ClickX
+                                    mh.MensekiData(ii, 5) = zahyoY + ClickY
                                     iiw = 1
                                 End If
                             End If
@@ -568,20 +568,20 @@ Partial Public Class maincad
                             For i = 1 To mh.SankakuDataCount
                                 If mh.MensekiData(ii, 0) = mh.Kaisu And mh.MensekiData(ii, 9) = 5 Then
                                     If iim = 0 And mh.SankakuData(i, 1) - 1 <= Val(mh.MensekiData(ii, 1)) And mh.SankakuData(i, 1) + 1 >= Val(mh.MensekiData(ii, 1)) And mh.SankakuData(i, 2) - 1 <= Val(mh.MensekiData(ii, 2)) And mh.SankakuData(i, 2) + 1 >= Val(mh.MensekiData(ii, 2)) Then
-                                        mh.MensekiData(ii, 1) = mh.MensekiData(ii, 1) + imq
-                                        mh.MensekiData(ii, 2) = mh.MensekiData(ii, 2) + imr
+                                        mh.MensekiData(ii, 1) = mh.MensekiData(ii, 1) + ClickX
+                                        mh.MensekiData(ii, 2) = mh.MensekiData(ii, 2) + ClickY
                                         iim = 1
                                     End If
                                     If iiw = 0 And mh.SankakuData(i, 1) - 1 <= Val(mh.MensekiData(ii, 4)) And mh.SankakuData(i, 1) + 1 >= Val(mh.MensekiData(ii, 4)) And mh.SankakuData(i, 2) - 1 <= Val(mh.MensekiData(ii, 5)) And mh.SankakuData(i, 2) + 1 >= Val(mh.MensekiData(ii, 5)) Then
-                                        mh.MensekiData(ii, 4) = mh.MensekiData(ii, 4) + imq
-                                        mh.MensekiData(ii, 5) = mh.MensekiData(ii, 5) + imr
+                                        mh.MensekiData(ii, 4) = mh.MensekiData(ii, 4) + ClickX
+                                        mh.MensekiData(ii, 5) = mh.MensekiData(ii, 5) + ClickY
                                         iiw = 1
                                     End If
                                 End If
                             Next
                         Next
                     End If
-                    Call tjc()
+                    Call ClearSelectionMarks()
                     mh.SentakuZumiChk = False
                     ipj = 0
                 Else
@@ -592,13 +592,13 @@ Partial Public Class maincad
                             iim = 0
                             iiw = 0
                             If iim = 0 And mh.MensekiData(ii, 0) = mh.Kaisu And mh.SankakuData(1, 1) - 1 <= Val(mh.MensekiData(ii, 1)) And mh.SankakuData(1, 1) + 1 >= Val(mh.MensekiData(ii, 1)) And mh.SankakuData(1, 2) - 1 <= Val(mh.MensekiData(ii, 2)) And mh.SankakuData(1, 2) + 1 >= Val(mh.MensekiData(ii, 2)) Then
-                                mh.MensekiData(ii, 1) = zahyoX + imq
-                                mh.MensekiData(ii, 2) = zahyoY + imr
+                                mh.MensekiData(ii, 1) = zahyoX + ClickX
+                                mh.MensekiData(ii, 2) = zahyoY + ClickY
                                 iim = 1
                             End If
                             If iiw = 0 And mh.MensekiData(ii, 0) = mh.Kaisu And mh.SankakuData(1, 1) - 1 <= Val(mh.MensekiData(ii, 4)) And mh.SankakuData(1, 1) + 1 >= Val(mh.MensekiData(ii, 4)) And mh.SankakuData(1, 2) - 1 <= Val(mh.MensekiData(ii, 5)) And mh.SankakuData(1, 2) + 1 >= Val(mh.MensekiData(ii, 5)) Then
-                                mh.MensekiData(ii, 4) = zahyoX + imq
-                                mh.MensekiData(ii, 5) = zahyoY + imr
+                                mh.MensekiData(ii, 4) = zahyoX + ClickX
+                                mh.MensekiData(ii, 5) = zahyoY + ClickY
                                 iiw = 1
                             End If
                         Next
@@ -608,13 +608,13 @@ Partial Public Class maincad
                             iiw = 0
                             For i = 1 To mh.SankakuDataCount
                                 If iim = 0 And mh.MensekiData(ii, 0) = mh.Kaisu And mh.SankakuData(i, 1) - 1 <= Val(mh.MensekiData(ii, 1)) And mh.SankakuData(i, 1) + 1 >= Val(mh.MensekiData(ii, 1)) And mh.SankakuData(i, 2) - 1 <= Val(mh.MensekiData(ii, 2)) And mh.SankakuData(i, 2) + 1 >= Val(mh.MensekiData(ii, 2)) Then
-                                    mh.MensekiData(ii, 1) = mh.MensekiData(ii, 1) + imq
-                                    mh.MensekiData(ii, 2) = mh.MensekiData(ii, 2) + imr
+                                    mh.MensekiData(ii, 1) = mh.MensekiData(ii, 1) + ClickX
+                                    mh.MensekiData(ii, 2) = mh.MensekiData(ii, 2) + ClickY
                                     iim = 1
                                 End If
                                 If iiw = 0 And mh.MensekiData(ii, 0) = mh.Kaisu And mh.SankakuData(i, 1) - 1 <= Val(mh.MensekiData(ii, 4)) And mh.SankakuData(i, 1) + 1 >= Val(mh.MensekiData(ii, 4)) And mh.SankakuData(i, 2) - 1 <= Val(mh.MensekiData(ii, 5)) And mh.SankakuData(i, 2) + 1 >= Val(mh.MensekiData(ii, 5)) Then
-                                    mh.MensekiData(ii, 4) = mh.MensekiData(ii, 4) + imq
-                                    mh.MensekiData(ii, 5) = mh.MensekiData(ii, 5) + imr
+                                    mh.MensekiData(ii, 4) = mh.MensekiData(ii, 4) + ClickX
+                                    mh.MensekiData(ii, 5) = mh.MensekiData(ii, 5) + ClickY
                                     iiw = 1
                                 End If
                             Next
@@ -639,10 +639,10 @@ Partial Public Class maincad
                 Call irx(mh.ptStart, mh.ptEnd)
 
             End If
-            ' The new end point is the start (imi, imm) shifted by the typed offset, so start
+            ' The new end point is the start (DragStartX, DragStartY) shifted by the typed offset, so start
             ' (100, 50) with offset (30, 0) ends at (130, 50).
-            imk = imi + imq
-            imo = imm + imr
+            DragEndX = DragStartX + ClickX
+            DragEndY = DragStartY + ClickY
             ' The line table takes at most 1000 rows. When it is full the user is warned, the
             ' panel is hidden, the plan is redrawn and nothing is added. The check comes before
             ' LineCount is raised, so no partial row is left.
@@ -654,12 +654,12 @@ Partial Public Class maincad
                 Exit Sub
             End If
             ' LineCount is raised before the new row is filled, so every write below targets the
-            ' new last row. tgn() runs after column 0 already holds the row type.
+            ' new last row. SetDrawnSegmentCoords() runs after column 0 already holds the row type.
             mh.LineCount = mh.LineCount + 1
 
             mh.CadData(mh.LineCount, 0) = 1
 
-            Call tgn()
+            Call SetDrawnSegmentCoords()
 
             mh.CadData(mh.LineCount, 5) = 0
             mh.CadData(mh.LineCount, 6) = 1
@@ -680,8 +680,8 @@ Partial Public Class maincad
                 Call irx(mh.ptStart, mh.ptEnd)
             End If
 
-            imk = imi + imq
-            imo = imm + imr
+            DragEndX = DragStartX + ClickX
+            DragEndY = DragStartY + ClickY
 
             If mh.LineCount = 1000 Then
                 MessageBox.Show(ml.ohx(), ml.ohy(), MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -769,38 +769,38 @@ Partial Public Class maincad
 
             mh.CadData(mh.LineCount, 0) = 4
 
-            Call tgn()
+            Call SetDrawnSegmentCoords()
 
             ' Orientation compares positions truncated to one decimal, so 5.01 and 5.09 count as
-            ' equal here, while the recompute in the move branches compares exactly. iox is 1 when
+            ' equal here, while the recompute in the move branches compares exactly. MovedKabeDirection is 1 when
             ' the wall runs toward larger values along its main axis and 2 when reversed. For
-            ' example, (100, 50) to (70, 50) is horizontal with iox 2 and column 12 set to 1.
-            If Fix(imm * 10) / 10 = Fix(imo * 10) / 10 Then
-                If imi < imk Then
-                    iox = 1
+            ' example, (100, 50) to (70, 50) is horizontal with MovedKabeDirection 2 and column 12 set to 1.
+            If Fix(DragStartY * 10) / 10 = Fix(DragEndY * 10) / 10 Then
+                If DragStartX < DragEndX Then
+                    MovedKabeDirection = 1
                 Else
-                    iox = 2
+                    MovedKabeDirection = 2
                 End If
                 mh.CadData(mh.LineCount, 12) = 1
-            ElseIf Fix(imi * 10) / 10 = Fix(imk * 10) / 10 Then
-                If imm < imo Then
-                    iox = 1
+            ElseIf Fix(DragStartX * 10) / 10 = Fix(DragEndX * 10) / 10 Then
+                If DragStartY < DragEndY Then
+                    MovedKabeDirection = 1
                 Else
-                    iox = 2
+                    MovedKabeDirection = 2
                 End If
                 mh.CadData(mh.LineCount, 12) = 2
-            ElseIf Math.Abs(imi - imk) >= Math.Abs(imm - imo) Then
-                If imi < imk Then
-                    iox = 1
+            ElseIf Math.Abs(DragStartX - DragEndX) >= Math.Abs(DragStartY - DragEndY) Then
+                If DragStartX < DragEndX Then
+                    MovedKabeDirection = 1
                 Else
-                    iox = 2
+                    MovedKabeDirection = 2
                 End If
                 mh.CadData(mh.LineCount, 12) = 3
             Else
-                If imm < imo Then
-                    iox = 1
+                If DragStartY < DragEndY Then
+                    MovedKabeDirection = 1
                 Else
-                    iox = 2
+                    MovedKabeDirection = 2
                 End If
                 mh.CadData(mh.LineCount, 12) = 4
             End If
@@ -824,7 +824,7 @@ Partial Public Class maincad
 
                 ' Reversed walls swap brace types 1→2, 4→5 and 7→8. Other types are kept in either
                 ' direction.
-                If iox = 1 Then
+                If MovedKabeDirection = 1 Then
                     mh.CadData(mh.LineCount, 11) = mh.SujikaiSyurui
                 ElseIf mh.SujikaiSyurui = 1 Then
                     mh.CadData(mh.LineCount, 11) = 2
@@ -846,7 +846,7 @@ Partial Public Class maincad
                 ElseIf mh.KabeBairitu = 2.5 Then
                     mh.CadData(mh.LineCount, 10) = 4
                 ElseIf mh.KabeBairitu = 3.5 Then
-                    If iox = 1 Then
+                    If MovedKabeDirection = 1 Then
                         mh.CadData(mh.LineCount, 10) = 5
                     Else
                         mh.CadData(mh.LineCount, 10) = 6
@@ -858,7 +858,7 @@ Partial Public Class maincad
                 ElseIf mh.KabeBairitu = 5 Then
                     mh.CadData(mh.LineCount, 10) = 3
                 Else
-                    If iox = 1 Then
+                    If MovedKabeDirection = 1 Then
                         mh.CadData(mh.LineCount, 10) = 1
                     Else
                         mh.CadData(mh.LineCount, 10) = 2
@@ -885,7 +885,7 @@ skp:
                 金物数量一覧ToolStripMenuItem.Enabled = False
             End If
 
-            Call tdx() '梁の接続面を設定する
+            Call CheckKabeOverlap() '梁の接続面を設定する
 
             ' The plan is redrawn here and again at the end of the routine.
             Call GamenSaihyoji()
@@ -909,28 +909,28 @@ skp:
                         ' SentakuTakakuYukaCount.
                         If mh.CadData(ii, 8) = mh.Kaisu And mh.CadData(ii, 0) = 2 And mh.CadData(ii, 9) = mh.SentakuKaku4Count Then
 
-                            mh.CadData(ii, 1) = mh.CadData(ii, 1) + imq
-                            mh.CadData(ii, 2) = mh.CadData(ii, 2) + imr
-                            mh.CadData(ii, 3) = mh.CadData(ii, 3) + imq
-                            mh.CadData(ii, 4) = mh.CadData(ii, 4) + imr
+                            mh.CadData(ii, 1) = mh.CadData(ii, 1) + ClickX
+                            mh.CadData(ii, 2) = mh.CadData(ii, 2) + ClickY
+                            mh.CadData(ii, 3) = mh.CadData(ii, 3) + ClickX
+                            mh.CadData(ii, 4) = mh.CadData(ii, 4) + ClickY
 
                         ElseIf mh.CadData(ii, 8) = mh.Kaisu And mh.CadData(ii, 0) = 5 And mh.CadData(ii, 9) = mh.SentakuKaku3Count Then
 
-                            mh.CadData(ii, 1) = mh.CadData(ii, 1) + imq
-                            mh.CadData(ii, 2) = mh.CadData(ii, 2) + imr
-                            mh.CadData(ii, 3) = mh.CadData(ii, 3) + imq
-                            mh.CadData(ii, 4) = mh.CadData(ii, 4) + imr
+                            mh.CadData(ii, 1) = mh.CadData(ii, 1) + ClickX
+                            mh.CadData(ii, 2) = mh.CadData(ii, 2) + ClickY
+                            mh.CadData(ii, 3) = mh.CadData(ii, 3) + ClickX
+                            mh.CadData(ii, 4) = mh.CadData(ii, 4) + ClickY
                         ElseIf mh.CadData(ii, 8) = mh.Kaisu And mh.CadData(ii, 0) = 500 And mh.CadData(ii, 9) = mh.SentakuTakakuYukaCount Then
 
-                            mh.CadData(ii, 1) = mh.CadData(ii, 1) + imq
-                            mh.CadData(ii, 2) = mh.CadData(ii, 2) + imr
-                            mh.CadData(ii, 3) = mh.CadData(ii, 3) + imq
-                            mh.CadData(ii, 4) = mh.CadData(ii, 4) + imr
+                            mh.CadData(ii, 1) = mh.CadData(ii, 1) + ClickX
+                            mh.CadData(ii, 2) = mh.CadData(ii, 2) + ClickY
+                            mh.CadData(ii, 3) = mh.CadData(ii, 3) + ClickX
+                            mh.CadData(ii, 4) = mh.CadData(ii, 4) + ClickY
 
                             ' Type 500 rows carry a further X,Y pair in columns 12 and 13, which
                             ' shifts together with the endpoints.
-                            mh.CadData(ii, 12) = mh.CadData(ii, 12) + imq
-                            mh.CadData(ii, 13) = mh.CadData(ii, 13) + imr
+                            mh.CadData(ii, 12) = mh.CadData(ii, 12) + ClickX
+                            mh.CadData(ii, 13) = mh.CadData(ii, 13) + ClickY
 
 
                         End If
@@ -943,10 +943,10 @@ skp:
 
                         If mh.CadData(ii, 8) = mh.Kaisu And mh.CadData(ii, 0) = 10 And mh.CadData(ii, 9) = mh.SentakuKaku4Count Then
 
-                            mh.CadData(ii, 1) = mh.CadData(ii, 1) + imq
-                            mh.CadData(ii, 2) = mh.CadData(ii, 2) + imr
-                            mh.CadData(ii, 3) = mh.CadData(ii, 3) + imq
-                            mh.CadData(ii, 4) = mh.CadData(ii, 4) + imr
+                            mh.CadData(ii, 1) = mh.CadData(ii, 1) + ClickX
+                            mh.CadData(ii, 2) = mh.CadData(ii, 2) + ClickY
+                            mh.CadData(ii, 3) = mh.CadData(ii, 3) + ClickX
+                            mh.CadData(ii, 4) = mh.CadData(ii, 4) + ClickY
 
                         End If
                     Next
@@ -980,11 +980,11 @@ skp:
             ' at +20.
             For i = 1 To ina
 
-                imz(i, 1) = imz(i, 1) + imq
-                imz(i, 3) = imz(i, 3) + imq
+                imz(i, 1) = imz(i, 1) + ClickX
+                imz(i, 3) = imz(i, 3) + ClickX
 
-                imz(i, 2) = imz(i, 2) + imr
-                imz(i, 4) = imz(i, 4) + imr
+                imz(i, 2) = imz(i, 2) + ClickY
+                imz(i, 4) = imz(i, 4) + ClickY
 
                 ' Copies in these modes take the current group counter in column 9: Kaku4Count for
                 ' types 2, 10 and 21, and Kaku3Count for type 5. Other types keep the value they
@@ -1020,10 +1020,10 @@ skp:
             End If
 
             If mh.WorkSentakuSyile = 1 Then
-                ' iow is True only for the duration of tll().
-                iow = True
-                Call tll()
-                iow = False
+                ' DedupAfterMove is True only for the duration of CompactDrawingTables().
+                DedupAfterMove = True
+                Call CompactDrawingTables()
+                DedupAfterMove = False
             End If
         End If
 

@@ -115,11 +115,11 @@ Partial Public Class maincad
 	End Sub
 
 	Private Sub Text属性移動Ｙ_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text属性移動Ｙ.KeyPress, Text属性移動Ｘ.KeyPress, Text属性移動座標Ｙ.KeyPress, Text属性移動座標Ｘ.KeyPress
-		' Enter runs tml; any other character outside kfb to kfc that is not kfd, kfe or kfs is
+		' Enter runs MoveByTypedOffset; any other character outside kfb to kfc that is not kfd, kfe or kfs is
 		' rejected.
 		If e.KeyChar = Chr(13) Then
 			e.Handled = True
-			Call tml()
+			Call MoveByTypedOffset()
 		ElseIf (e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc()) AndAlso (e.KeyChar <> ma.ml.kfd() And e.KeyChar <> ma.ml.kfe() And e.KeyChar <> ma.ml.kfs()) Then
 			e.Handled = True
 		End If
@@ -236,11 +236,11 @@ Partial Public Class maincad
 		End Select
 
 		Cursor.Current = Cursors.WaitCursor
-		' The board is moved back to the origin before tcr redraws it, and the scroll is reset
+		' The board is moved back to the origin before DrawJikugumiView redraws it, and the scroll is reset
 		' afterwards so the view opens at the top-left.
 		ShigutiSubBord.Top = 0 ''大きさ復元
 		ShigutiSubBord.Left = 0
-		Call tcr()
+		Call DrawJikugumiView()
 		Cursor.Current = Cursors.Default
 		ShigutiSubBord.Select()
 		'コントロールの最初めに表示

@@ -252,7 +252,7 @@ Partial Public Class maincad
 
         TabControl1.Visible = False
         ' Lets the hidden tab control repaint before the remaining layout changes and the redraw
-        ' in tcr.
+        ' in DrawJikugumiView.
         Application.DoEvents()
         Panelグリッド分割.Enabled = False
         Panel上下階枠.Enabled = False
@@ -263,9 +263,9 @@ Partial Public Class maincad
         ToolStrip概要.Checked = False
         ToolStrip概要.Image = My.Resources.Settei1
         RadioButtonＸ方向.Checked = True
-        ' Set before tcr so the redraw uses this axis setting.
+        ' Set before DrawJikugumiView so the redraw uses this axis setting.
         ma.mh.JikuHyoji = 1
-        tcr()
+        DrawJikugumiView()
 
         GroupBox2.Visible = True
 
@@ -304,7 +304,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Every origin menu item only shows this message; none of them changes the origin.
     ''' </summary>
-    Private Sub ButtonＤＸＦ図面削除_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 原点中央ToolStripMenuItem.Click, 原点左上ToolStripMenuItem.Click, 原点右上ToolStripMenuItem.Click, 原点左下ToolStripMenuItem.Click, 原点右下ToolStripMenuItem.Click
+    Private Sub 原点中央ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 原点中央ToolStripMenuItem.Click, 原点左上ToolStripMenuItem.Click, 原点右上ToolStripMenuItem.Click, 原点左下ToolStripMenuItem.Click, 原点右下ToolStripMenuItem.Click
         MessageBox.Show(ma.ml.ofg(), ma.ml.ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
     End Sub
 

@@ -13,17 +13,17 @@ Partial Public Class maincad
         ' Tag 1 or 2 picks the panel; any other tag moves nothing.
         Select Case sender.Tag
             Case 1
-                If ins = True Then
+                If DragInProgress = True Then
                     ' Moves by how far the pointer has moved from the grab point. A panel at X 100
                     ' grabbed at 20 with the pointer now at 35 moves to 115.
-                    s = Panel壁仕様設定.Location.X + e.X - inu.X
-                    ss = Panel壁仕様設定.Location.Y + e.Y - inu.Y
+                    s = Panel壁仕様設定.Location.X + e.X - DragStartPoint.X
+                    ss = Panel壁仕様設定.Location.Y + e.Y - DragStartPoint.Y
                     Panel壁仕様設定.Location = New Point(s, ss)
                 End If
             Case 2
-                If ins = True Then
-                    s = Panel壁仕様複写.Location.X + e.X - inu.X
-                    ss = Panel壁仕様複写.Location.Y + e.Y - inu.Y
+                If DragInProgress = True Then
+                    s = Panel壁仕様複写.Location.X + e.X - DragStartPoint.X
+                    ss = Panel壁仕様複写.Location.Y + e.Y - DragStartPoint.Y
                     Panel壁仕様複写.Location = New Point(s, ss)
                 End If
         End Select
@@ -32,12 +32,12 @@ Partial Public Class maincad
     End Sub
 
     ''' <summary>
-    ''' Starts dragging a wall-spec panel by its title bar; inu is the grab point inside the panel.
+    ''' Starts dragging a wall-spec panel by its title bar; DragStartPoint is the grab point inside the panel.
     ''' </summary>
     Private Sub タイトルバー_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Panel壁仕様設定.MouseDown, Panel壁仕様複写.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Left Then
-            ins = True
-            inu = e.Location
+            DragInProgress = True
+            DragStartPoint = e.Location
             DirectCast(sender, Control).Cursor = Cursors.SizeAll
         End If
     End Sub
@@ -46,7 +46,7 @@ Partial Public Class maincad
         If e.Button = Windows.Forms.MouseButtons.Left Then
             ' Nothing assigned to a Boolean gives False. Both panels' cursors are reset whichever
             ' one sent the event.
-            ins = Nothing
+            DragInProgress = Nothing
             Panel壁仕様設定.Cursor = Cursors.Default
             Panel壁仕様複写.Cursor = Cursors.Default
         End If
@@ -89,9 +89,9 @@ Partial Public Class maincad
         ' Panning only applies when the drawing is larger than its container in at least one
         ' direction.
         If ShigutiSubBord.Width > ShigutiMainBord.Width Or ShigutiSubBord.Height > ShigutiMainBord.Height Then
-            If ins = True Then
+            If DragInProgress = True Then
                 If ShigutiSubBord.Width > ShigutiMainBord.Width Then
-                    s = ShigutiSubBord.Location.X + e.X - inu.X
+                    s = ShigutiSubBord.Location.X + e.X - DragStartPoint.X
                     ' Clamps X to the range from main width minus sub width up to 0. With 800 and
                     ' 1200 that is -400 to 0. A direction that fits is held at 0.
                     If s > 0 Then s = 0
@@ -104,7 +104,7 @@ Partial Public Class maincad
                 End If
                 If ShigutiSubBord.Height > ShigutiMainBord.Height Then
 
-                    ss = ShigutiSubBord.Location.Y + e.Y - inu.Y
+                    ss = ShigutiSubBord.Location.Y + e.Y - DragStartPoint.Y
 
                     If ss > 0 Then ss = 0
                     If ShigutiSubBord.Height + ss < ShigutiMainBord.Height Then
@@ -135,14 +135,14 @@ Partial Public Class maincad
     End Sub
 
     ''' <summary>
-    ''' Starts panning the frame drawing while it is larger than its container; inu is the grab
+    ''' Starts panning the frame drawing while it is larger than its container; DragStartPoint is the grab
     ''' point.
     ''' </summary>
     Private Sub シギューティサブボード_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ShigutiSubBord.MouseDown
         If ShigutiSubBord.Width > ShigutiMainBord.Width Or ShigutiSubBord.Height > ShigutiMainBord.Height Then
             If e.Button = Windows.Forms.MouseButtons.Left Then
-                ins = True
-                inu = e.Location
+                DragInProgress = True
+                DragStartPoint = e.Location
                 ShigutiSubBord.Cursor = Cursors.Hand
             End If
         End If
@@ -152,7 +152,7 @@ Partial Public Class maincad
         ' Releases the drag only while panning applies, and only for the left button.
         If ShigutiSubBord.Width > ShigutiMainBord.Width Or ShigutiSubBord.Height > ShigutiMainBord.Height Then
             If e.Button = Windows.Forms.MouseButtons.Left Then
-                ins = Nothing
+                DragInProgress = Nothing
                 ShigutiSubBord.Cursor = Cursors.Default
             End If
         End If
@@ -162,7 +162,7 @@ Partial Public Class maincad
     ''' Column 8 picks flag 1, 2 or 3; other values set none. All flags are reset first, so with no
     ''' lines they stay False.
     ''' </summary>
-    Private Sub tmn()
+    Private Sub CheckSujikai900MimanX()
 
 
         mh.Sujikai900MimanChkX1 = False
@@ -207,9 +207,9 @@ Partial Public Class maincad
     End Sub
 
     ''' <summary>
-    ''' Same test as tmn, but for vertical lines (equal X ends), setting the Y flags.
+    ''' Same test as CheckSujikai900MimanX, but for vertical lines (equal X ends), setting the Y flags.
     ''' </summary>
-    Private Sub tmo()
+    Private Sub CheckSujikai900MimanY()
 
 
         mh.Sujikai900MimanChkY1 = False
@@ -249,7 +249,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Same test for lines that are neither horizontal nor vertical, setting the N flags.
     ''' </summary>
-    Private Sub tmp()
+    Private Sub CheckSujikai900MimanN()
 
 
         mh.Sujikai900MimanChkN1 = False

@@ -19,7 +19,7 @@ Partial Public Class maincad
     ''' through ogh and the second from ogi through ogr, in that order. A missing file is skipped.
     ''' If the first delete throws, the method stops before the second file is tried.
     ''' </summary>
-    Private Sub tmr()
+    Private Sub DeleteUndoSnapshot()
 
         If iqg = 1 Then
             ' Dir returns an empty string when nothing matches. That keeps a missing file away

@@ -372,7 +372,7 @@ Partial Public Class maincad
 
         ' Only these modes get a follow-up call after the redraw.
         If mh.WorkStyle = 21 Or mh.WorkStyle = 22 Or mh.WorkStyle = 31 Then
-            tox()
+            DrawTakakuPolyline()
 
         ElseIf mh.WorkStyle = 7 AndAlso mh.Sankaku = 1 Then
             tpe()

@@ -6,7 +6,7 @@ Partial Public Class maincad
     ''' loads the area table; otherwise it loads the drawing data. Any runtime error closes this
     ''' form.
     ''' </summary>
-    Private Sub tms()
+    Private Sub LoadUndoSnapshot()
         On Error GoTo ErrorEnd
 
         Dim i As Integer

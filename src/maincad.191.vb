@@ -7,7 +7,7 @@ Partial Public Class maincad
     ''' Saves to one of ten work files chosen by iqg (1 to 10) under the path prefix ipy. Any other
     ''' iqg writes nothing.
     ''' </summary>
-    Private Sub tmy()
+    Private Sub SaveUndoSnapshot()
 
         ' MensekiData is written, to ofy through ogh, only when WorkSentakuSyile is 12, WorkStyle
         ' is 110 and ijb is 0. Every other case writes CadData to ogi through ogr.
@@ -377,7 +377,7 @@ MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button
         For w_CNT = 0 To mh.LineCount
             ' The clearing test is wider than the trigger above: it has no upper bound of 4 and
             ' also takes any line whose column 0 is 8. Rows are zeroed across columns 0 to 15,
-            ' and tll then packs them out of the table.
+            ' and CompactDrawingTables then packs them out of the table.
             If mh.CadData(w_CNT, 8) >= mh.Kaidate + 2 Or mh.CadData(w_CNT, 0) = 8 Then
                 For w_CNT2 = 0 To 15
                     mh.CadData(w_CNT, w_CNT2) = 0
@@ -387,7 +387,7 @@ MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button
 
         mh.HozonCHK = True
 
-        tll()
+        CompactDrawingTables()
 
         GamenSaihyoji()
 

@@ -197,8 +197,8 @@ Partial Public Class maincad
         mh.SinCount = mh.SinCount + ListBox1.Items.Count
         mh.XSinCount = ListBox1.Items.Count
         ' The grid must be fully rebuilt before the area and redraw steps run.
-        Call tll()
-        Call toy()
+        Call CompactDrawingTables()
+        Call CalcYukaMensekiPerStorey()
         Call GamenSaihyoji()
         Exit Sub
 
@@ -234,7 +234,7 @@ Partial Public Class maincad
         Next
 
         mh.HozonCHK = True
-        Call tll()
+        Call CompactDrawingTables()
         Call GamenSaihyoji()
 
         戻るToolStripMenuItem.Enabled = False '戻るを出来なくする
@@ -264,7 +264,7 @@ Partial Public Class maincad
         Next
 
         mh.HozonCHK = True
-        Call tll()
+        Call CompactDrawingTables()
         Call GamenSaihyoji()
 
         戻るToolStripMenuItem.Enabled = False '戻るを出来なくする
@@ -294,7 +294,7 @@ Partial Public Class maincad
         Next
 
         mh.HozonCHK = True
-        Call tll()
+        Call CompactDrawingTables()
         Call GamenSaihyoji()
         戻るToolStripMenuItem.Enabled = False '戻るを出来なくする
         ToolStrip戻る.Enabled = False '戻るを出来なくする

@@ -5,7 +5,7 @@ Partial Public Class maincad
     ''' Draws the wall lines of the floor mh.Kaisu. Column 7 picks the wall type and column 9 = 5
     ''' marks a row. Marked rows are magenta whatever their type.
     ''' </summary>
-    Private Sub tnc()
+    Private Sub DrawKabetyoLines()
 
         Dim pen1 As New Pen(ColorTranslator.FromOle(RGB(0, 0, 255)))
         Dim spx(4) As Integer
@@ -36,7 +36,7 @@ Partial Public Class maincad
                     spx(2) = Int(Val(mh.KabetyoData(i, 2)))
                     spx(3) = Int(Val(mh.KabetyoData(i, 4)))
                     spx(4) = Int(Val(mh.KabetyoData(i, 5)))
-                    iny.DrawLine(pen1, spx(1), spx(2), spx(3), spx(4))
+                    CanvasGraphics.DrawLine(pen1, spx(1), spx(2), spx(3), spx(4))
                 End If
             End If
         Next i
@@ -55,7 +55,7 @@ Partial Public Class maincad
                     spx(2) = Int(Val(mh.KabetyoData(i, 2)))
                     spx(3) = Int(Val(mh.KabetyoData(i, 4)))
                     spx(4) = Int(Val(mh.KabetyoData(i, 5)))
-                    iny.DrawLine(pen1, spx(1), spx(2), spx(3), spx(4))
+                    CanvasGraphics.DrawLine(pen1, spx(1), spx(2), spx(3), spx(4))
                 End If
             End If
         Next i
@@ -65,7 +65,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Draws the single-line division walls (column 7 = 1) of the current floor at width 50.
     ''' </summary>
-    Private Sub tnd()
+    Private Sub DrawKabetyoSingleLines()
         Dim pen1 As New Pen(ColorTranslator.FromOle(RGB(0, 0, 255)))
         Dim spx(6) As Integer
         Dim i As Integer
@@ -93,7 +93,7 @@ Partial Public Class maincad
                 spx(2) = Int(Val(mh.BunkatuData(i, 2)))
                 spx(3) = Int(Val(mh.BunkatuData(i, 3)))
                 spx(4) = Int(Val(mh.BunkatuData(i, 4)))
-                iny.DrawLine(pen1, spx(1), spx(2), spx(3), spx(4))
+                CanvasGraphics.DrawLine(pen1, spx(1), spx(2), spx(3), spx(4))
             End If
 NEXT_i1:
         Next i
@@ -108,7 +108,7 @@ NEXT_i1:
                     spx(2) = Int(Val(mh.BunkatuData(i, 2)))
                     spx(3) = Int(Val(mh.BunkatuData(i, 3)))
                     spx(4) = Int(Val(mh.BunkatuData(i, 4)))
-                    iny.DrawLine(pen1, spx(1), spx(2), spx(3), spx(4))
+                    CanvasGraphics.DrawLine(pen1, spx(1), spx(2), spx(3), spx(4))
                 End If
             End If
         Next i
@@ -119,7 +119,7 @@ NEXT_i1:
     ''' Draws the type 2 division walls as two width-30 lines, 60 units on each side of the centre
     ''' line.
     ''' </summary>
-    Private Sub tne()
+    Private Sub DrawKabetyoDoubleLines()
         Dim pen1 As New Pen(ColorTranslator.FromOle(RGB(0, 0, 255)))
         Dim spx(6) As Integer
         Dim i As Integer
@@ -167,8 +167,8 @@ NEXT_i1:
                     ' Both lines are pulled in by 60 at each end. For example, x = 1000 and y from
                     ' 0 to 900 gives lines at x = 940 and x = 1060, running from y = 60 to y =
                     ' 840.
-                    iny.DrawLine(pen1, spx(1) - 60, spx(2) + 60, spx(3) - 60, spx(4) - 60)
-                    iny.DrawLine(pen1, spx(1) + 60, spx(2) + 60, spx(3) + 60, spx(4) - 60)
+                    CanvasGraphics.DrawLine(pen1, spx(1) - 60, spx(2) + 60, spx(3) - 60, spx(4) - 60)
+                    CanvasGraphics.DrawLine(pen1, spx(1) + 60, spx(2) + 60, spx(3) + 60, spx(4) - 60)
                 ElseIf mh.BunkatuData(i, 2) = mh.BunkatuData(i, 4) Then
 
                     ' For a horizontal wall, the end points are swapped so spx(1) holds the
@@ -184,8 +184,8 @@ NEXT_i1:
                         spx(3) = Int(Val(mh.BunkatuData(i, 1)))
                         spx(4) = Int(Val(mh.BunkatuData(i, 2)))
                     End If
-                    iny.DrawLine(pen1, spx(1) + 60, spx(2) + 60, spx(3) - 60, spx(4) + 60)
-                    iny.DrawLine(pen1, spx(1) + 60, spx(2) - 60, spx(3) - 60, spx(4) - 60)
+                    CanvasGraphics.DrawLine(pen1, spx(1) + 60, spx(2) + 60, spx(3) - 60, spx(4) + 60)
+                    CanvasGraphics.DrawLine(pen1, spx(1) + 60, spx(2) - 60, spx(3) - 60, spx(4) - 60)
                 Else
                     ' For a diagonal wall, the offset is the direction (dx, dy) turned a quarter
                     ' turn and scaled to length 60. For example, (0,0) to (300,400) gives dx =
@@ -203,8 +203,8 @@ NEXT_i1:
 
                     ' Unlike the vertical and horizontal cases, diagonal lines keep their full
                     ' length at both ends.
-                    iny.DrawLine(pen1, spx(1) + spx(6), spx(2) - spx(5), spx(3) + spx(6), spx(4) - spx(5))
-                    iny.DrawLine(pen1, spx(1) - spx(6), spx(2) + spx(5), spx(3) - spx(6), spx(4) + spx(5))
+                    CanvasGraphics.DrawLine(pen1, spx(1) + spx(6), spx(2) - spx(5), spx(3) + spx(6), spx(4) - spx(5))
+                    CanvasGraphics.DrawLine(pen1, spx(1) - spx(6), spx(2) + spx(5), spx(3) - spx(6), spx(4) + spx(5))
                 End If
             End If
 NEXT_i1:
@@ -233,8 +233,8 @@ NEXT_i1:
                             spx(4) = Int(Val(mh.BunkatuData(i, 2)))
                         End If
 
-                        iny.DrawLine(pen1, spx(1) - 60, spx(2) + 60, spx(3) - 60, spx(4) - 60)
-                        iny.DrawLine(pen1, spx(1) + 60, spx(2) + 60, spx(3) + 60, spx(4) - 60)
+                        CanvasGraphics.DrawLine(pen1, spx(1) - 60, spx(2) + 60, spx(3) - 60, spx(4) - 60)
+                        CanvasGraphics.DrawLine(pen1, spx(1) + 60, spx(2) + 60, spx(3) + 60, spx(4) - 60)
                     ElseIf mh.BunkatuData(i, 2) = mh.BunkatuData(i, 4) Then
                         If mh.BunkatuData(i, 1) < mh.BunkatuData(i, 3) Then
                             spx(1) = Int(Val(mh.BunkatuData(i, 1)))
@@ -247,8 +247,8 @@ NEXT_i1:
                             spx(3) = Int(Val(mh.BunkatuData(i, 1)))
                             spx(4) = Int(Val(mh.BunkatuData(i, 2)))
                         End If
-                        iny.DrawLine(pen1, spx(1) + 60, spx(2) + 60, spx(3) - 60, spx(4) + 60)
-                        iny.DrawLine(pen1, spx(1) + 60, spx(2) - 60, spx(3) - 60, spx(4) - 60)
+                        CanvasGraphics.DrawLine(pen1, spx(1) + 60, spx(2) + 60, spx(3) - 60, spx(4) + 60)
+                        CanvasGraphics.DrawLine(pen1, spx(1) + 60, spx(2) - 60, spx(3) - 60, spx(4) - 60)
                     Else
                         spA7 = Val(mh.BunkatuData(i, 1)) - Val(mh.BunkatuData(i, 3))
                         spA6 = Val(mh.BunkatuData(i, 2)) - Val(mh.BunkatuData(i, 4))
@@ -258,8 +258,8 @@ NEXT_i1:
                         Next j
                         spx(5) = Int(spA7 * spk)
                         spx(6) = Int(spA6 * spk)
-                        iny.DrawLine(pen1, spx(1) + spx(6), spx(2) - spx(5), spx(3) + spx(6), spx(4) - spx(5))
-                        iny.DrawLine(pen1, spx(1) - spx(6), spx(2) + spx(5), spx(3) - spx(6), spx(4) + spx(5))
+                        CanvasGraphics.DrawLine(pen1, spx(1) + spx(6), spx(2) - spx(5), spx(3) + spx(6), spx(4) - spx(5))
+                        CanvasGraphics.DrawLine(pen1, spx(1) - spx(6), spx(2) + spx(5), spx(3) - spx(6), spx(4) + spx(5))
                     End If
                 End If
             End If

@@ -9,9 +9,9 @@ Partial Public Class maincad
     ''' <summary>
     ''' Draws each wall segment's column 6 value at the segment's midpoint, turned to follow the
     ''' segment's angle. Columns 1 and 2 are the start X and Y, and columns 4 and 5 are the end X
-    ''' and Y. iny must already be set.
+    ''' and Y. CanvasGraphics must already be set.
     ''' </summary>
-    Private Sub tni()
+    Private Sub DrawKabetyoValues()
         Dim Space, Index, i, j As Integer
         Dim degree2, degree3, degree4 As Double
 
@@ -47,7 +47,7 @@ Partial Public Class maincad
         ' The Y axis is flipped so plan coordinates, with Y growing upward, draw correctly; every
         ' Y below is negated to match. The flip at the end of the loop undoes this one, so the two
         ' must stay paired.
-        iny.ScaleTransform(1, -1)
+        CanvasGraphics.ScaleTransform(1, -1)
 
         For iz = 0 To mh.KabetyoCount - 1
 
@@ -58,15 +58,15 @@ Partial Public Class maincad
                     ' Passing the value through Val normalises the text, so "12.50" is shown as
                     ' "12.5".
                     se = Val(mh.KabetyoData(iz, 6))
-                    SO = iny.MeasureString(se, fo, 1000, sf)
+                    SO = CanvasGraphics.MeasureString(se, fo, 1000, sf)
 
                     ptF.X = (Val(mh.KabetyoData(iz, 1)) + Val(mh.KabetyoData(iz, 4))) / 2 - SO.Width / 2
                     ptF.Y = -Val(mh.KabetyoData(iz, 2)) - 50 - SO.Height
-                    iny.DrawString(se, fo, fore, ptF.X, ptF.Y)
+                    CanvasGraphics.DrawString(se, fo, fore, ptF.X, ptF.Y)
                 ElseIf mh.KabetyoData(iz, 1) = mh.KabetyoData(iz, 4) Then
 
                     se = Val(mh.KabetyoData(iz, 6))
-                    SO = iny.MeasureString(se, fo, 1000, sf)
+                    SO = CanvasGraphics.MeasureString(se, fo, 1000, sf)
 
                     ptF.X = Val(mh.KabetyoData(iz, 1))
                     ptF.Y = -(Val(mh.KabetyoData(iz, 2)) + Val(mh.KabetyoData(iz, 5))) / 2
@@ -74,13 +74,13 @@ Partial Public Class maincad
 
                     ' Move to the midpoint and rotate there, then undo both in reverse order. This
                     ' way the next segment starts from the flipped-only state.
-                    iny.TranslateTransform(ptF.X, ptF.Y)
-                    iny.RotateTransform(-90)
-                    iny.DrawString(se, fo, fore, -SO.Width / 2, -SO.Height - 50)
+                    CanvasGraphics.TranslateTransform(ptF.X, ptF.Y)
+                    CanvasGraphics.RotateTransform(-90)
+                    CanvasGraphics.DrawString(se, fo, fore, -SO.Width / 2, -SO.Height - 50)
 
 
-                    iny.RotateTransform(90)
-                    iny.TranslateTransform(-ptF.X, -ptF.Y)
+                    CanvasGraphics.RotateTransform(90)
+                    CanvasGraphics.TranslateTransform(-ptF.X, -ptF.Y)
 
                 Else
                     ' Both the horizontal and the vertical cases are handled above, so X
@@ -101,16 +101,16 @@ Partial Public Class maincad
                     End If
 
                     se = Val(mh.KabetyoData(iz, 6))
-                    SO = iny.MeasureString(se, fo, 1000, sf)
+                    SO = CanvasGraphics.MeasureString(se, fo, 1000, sf)
 
                     ptF.X = (Val(mh.KabetyoData(iz, 1)) + Val(mh.KabetyoData(iz, 4))) / 2
                     ptF.Y = -(Val(mh.KabetyoData(iz, 2)) + Val(mh.KabetyoData(iz, 5))) / 2
 
-                    iny.TranslateTransform(ptF.X, ptF.Y)
-                    iny.RotateTransform(-degree3)
-                    iny.DrawString(se, fo, fore, -SO.Width / 2, -SO.Height - 50)
-                    iny.RotateTransform(degree3)
-                    iny.TranslateTransform(-ptF.X, -ptF.Y)
+                    CanvasGraphics.TranslateTransform(ptF.X, ptF.Y)
+                    CanvasGraphics.RotateTransform(-degree3)
+                    CanvasGraphics.DrawString(se, fo, fore, -SO.Width / 2, -SO.Height - 50)
+                    CanvasGraphics.RotateTransform(degree3)
+                    CanvasGraphics.TranslateTransform(-ptF.X, -ptF.Y)
 
                 End If
 
@@ -118,7 +118,7 @@ Partial Public Class maincad
 
         Next
 
-        iny.ScaleTransform(1, -1)
+        CanvasGraphics.ScaleTransform(1, -1)
         fo.Dispose()
         fore.Dispose()
         sf.Dispose()
@@ -379,10 +379,10 @@ Partial Public Class maincad
     End Sub
 
     ''' <summary>
-    ''' Runs tnj before the highlight on GroupBox67 is cleared.
+    ''' Runs SumJitairyokuWeights before the highlight on GroupBox67 is cleared.
     ''' </summary>
-    Private Sub Button9_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button地耐力重量複写.Click
-        Call tnj()
+    Private Sub Button地耐力重量複写_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button地耐力重量複写.Click
+        Call SumJitairyokuWeights()
         GroupBox67.BackColor = Color.FromKnownColor(KnownColor.Control)
 
     End Sub

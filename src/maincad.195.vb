@@ -4,9 +4,9 @@ Partial Public Class maincad
     ''' <summary>
     ''' Totals the storey weights for the bearing check. With the strip option unchecked it uses the
     ''' mat foundation, otherwise the strip foundation. Only Kaidate 0 and 1 are handled; any other
-    ''' value writes a total of 0 and still calls tnr.
+    ''' value writes a total of 0 and still calls SnapshotJsZyuryo.
     ''' </summary>
-    Private Sub tnj()
+    Private Sub SumJitairyokuWeights()
 
         Dim d As Single = 0
         Dim s2 As Single = 0 '基礎含む
@@ -18,7 +18,7 @@ Partial Public Class maincad
                 d = Val(Text屋根採用重量1.Text) + Val(Text外壁採用重量1.Text) + Val(Text軒上壁面積12.Text) _
                 + Val(Text内壁採用重量1.Text) + Val(Text床採用重量1.Text)
                 ' Val reads blank or non-numeric text as 0. An all-zero sum leaves before any
-                ' output is written, so earlier results stay on screen and tnr is not called.
+                ' output is written, so earlier results stay on screen and SnapshotJsZyuryo is not called.
                 If d = 0 Then Exit Sub
                 Text地耐力重量1.Text = Format(d, ml.kfa)
                 ' Field 4 always holds the superstructure total, so the later lines can read it
@@ -90,9 +90,9 @@ Partial Public Class maincad
                 s2 = Val(Text地耐力重量1.Text) + Val(Text地耐力重量0.Text) + Val(Text地耐力重量2.Text)
             End If
         End If
-        ' The total is written before tnr runs.
+        ' The total is written before SnapshotJsZyuryo runs.
         Text地耐力重量計.Text = Format(s2, ml.kfa)
-        tnr()
+        SnapshotJsZyuryo()
         ' The results of the chosen foundation type are cleared so they must be recomputed, and
         ' its group is tinted.
         If Check布基礎概算.Checked = True Then
@@ -118,23 +118,23 @@ Partial Public Class maincad
 
     ''' <summary>
     ''' Takes the snapshot of the adopted weights that the ground-bearing total was built from, so
-    ''' jsKaze2 can tell later whether they have changed. jsZyuryoOld is sized here for jsKaze's
+    ''' WarnSaiyoJuryoChanged can tell later whether they have changed. jsZyuryoOld is sized here for SnapshotSaiyoJuryo's
     ''' 21 slots.
     ''' </summary>
-    Private Sub tnr()
+    Private Sub SnapshotJsZyuryo()
         ReDim jsZyuryoOld(20)
-        jsKaze()
+        SnapshotSaiyoJuryo()
     End Sub
 
     Private Sub Button簡地耐力重量複写_Click( _
    ByVal sender As Object, ByVal e As System.EventArgs) Handles Button簡地耐力重量複写.Click
-        tnk()
+        SumKanJitairyokuWeights()
     End Sub
     ''' <summary>
-    ''' Simplified version of tnj, which reads the computed labels and always uses the mat
+    ''' Simplified version of SumJitairyokuWeights, which reads the computed labels and always uses the mat
     ''' foundation.
     ''' </summary>
-    Private Sub tnk()
+    Private Sub SumKanJitairyokuWeights()
         Dim d, s2 As Single
         ma.mh.HozonCHK = True
         If ma.mh.Kaidate = 0 Then

@@ -41,7 +41,7 @@ Partial Public Class maincad
         Dim max2 As Single = 0
         Dim max21 As Single = 0
 
-        If iix = True Then Exit Sub
+        If AutoCalcRunning = True Then Exit Sub
 
         '建物短辺・長辺寸法換算(mm->m)　
         If Kaidate = 0 Then
@@ -148,7 +148,7 @@ Partial Public Class maincad
         Dim max2 As Single = 0
         Dim max21 As Single = 0
 
-        If iix = True Then Exit Sub
+        If AutoCalcRunning = True Then Exit Sub
 
 
         '建物短辺・長辺寸法換算(mm->m)　

@@ -200,7 +200,7 @@ Partial Public Class maincad
         Temp = ListBox1.Items.Item(0).ToString
 
         If LCase(Microsoft.VisualBasic.Right(Temp, 4)) = ml.ORGFLENAME Then
-            Call tgx()
+            Call LoadProjectFile()
         ElseIf LCase(Microsoft.VisualBasic.Right(Temp, 4)) = ml.ORGZRFLENAME Then
             Call tgy()
         ElseIf LCase(Microsoft.VisualBasic.Right(Temp, 3)) = ml.DATAKAKUCHO1 Then
@@ -254,15 +254,15 @@ Partial Public Class maincad
         End If
 
 
-        Call tlx()
-        Call tii()
+        Call PushRirekiNameToTop()
+        Call BuildYomikomiRirekiMenu()
         ' The title shows mh.Komoku(0) or the file name, depending on mh.FormNameChk.
         If mh.FormNameChk = False Then
             Me.Text = ml.AppName4 & mh.Komoku(0)
         Else
             Me.Text = ml.AppName4 & mh.FileName
         End If
-        Call teo()
+        Call DrawTokusyuKabeTable()
         ファイルToolStripMenuItem.Enabled = True
         If mh.KOJIFOLDACount > 0 Then 読込履歴ToolStripMenuItem.Enabled = True
         環境設定ToolStripMenuItem.Enabled = True

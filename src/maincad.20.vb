@@ -45,7 +45,7 @@ Partial Public Class maincad
                 ' 0.02 gives 30000.
                 viewHeight = Int(main_bord.Height / ma.mh.scaleFactor)
                 ' The step is applied first and undone if the view's lower edge would pass -60000,
-                ' so a refused step leaves GentenY unchanged and skips tln.
+                ' so a refused step leaves GentenY unchanged and skips RefreshJikugumiView.
                 If Int((-viewHeight) / 2 + viewHeight * ma.mh.GentenY) < -60000 Then
                     ma.mh.GentenY += 0.1
                     Exit Sub
@@ -91,7 +91,7 @@ Partial Public Class maincad
 
         End If
         ' Reached only after an accepted change.
-        Call tln
+        Call RefreshJikugumiView
     End Sub
 
     '入力モードで左キーを押されると「入力コード：37が渡される。

@@ -189,7 +189,7 @@ title:
         i積雪時処理 = 0
         i積雪時床処理 = 0
         i屋根特殊処理 = 0
-        iix = True
+        AutoCalcRunning = True
 
         ii = 0  '屋根区画の順番
         ix = 0

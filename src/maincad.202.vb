@@ -534,13 +534,13 @@ pass2:
         iwa_Layer = Fix(iwa_Layer * 100 + 0.9) / 100
         Text屋根地震時重量1.Text = Format(iwa_Layer, ml.kfa)
 
-        toi()
+        ClearJisinResultsForRecalc()
 
         '小屋裏も復旧必要
 
-        tnj()
+        SumJitairyokuWeights()
 
-        iix = False
+        AutoCalcRunning = False
         GroupBox67.BackColor = Color.FromKnownColor(KnownColor.Control)
     End Sub
 

@@ -82,11 +82,11 @@ Partial Public Class maincad
         ' floor area. Attic and solar weights are left out.
         Wd1 = Fix(Wd1 * 100 + 0.9) / 100
         Text屋根地震時重量2.Text = Format(Wd1, ml.kfa)
-        ' iix is True only while toi and tnj run.
-        iix = True
-        toi()
-        tnj()
-        iix = False
+        ' AutoCalcRunning is True only while ClearJisinResultsForRecalc and SumJitairyokuWeights run.
+        AutoCalcRunning = True
+        ClearJisinResultsForRecalc()
+        SumJitairyokuWeights()
+        AutoCalcRunning = False
 
         GroupBox67.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
     End Sub
@@ -99,7 +99,7 @@ Partial Public Class maincad
         Wd1 = 0
         Wd2 = 0
         WKaidate = mh.Kaidate + 1
-        iix = True
+        AutoCalcRunning = True
         ' Only checks whether any wall exists. When one does, the jump goes to the summing loop;
         ' otherwise a message is shown and this floor's results are cleared.
         For xi = 0 To mh.KabetyoCount - 1
@@ -138,8 +138,8 @@ Partial Public Class maincad
                 Groupベタ基礎.BackColor = System.Drawing.Color.FromArgb(230, 255, 230)  '1-09
             End If  '1-09
         End If  '1-09
-        iix = False
-        ' Every exit path must reset iix to False.
+        AutoCalcRunning = False
+        ' Every exit path must reset AutoCalcRunning to False.
         Exit Sub
 
 L00:
@@ -187,7 +187,7 @@ L00:
                 Groupベタ基礎.BackColor = System.Drawing.Color.FromArgb(230, 255, 230)  '1-09
             End If  '1-09
         End If  '1-09
-        iix = False
+        AutoCalcRunning = False
     End Sub
 
     Private Sub Button外壁長計算2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button外壁長計算2.Click
@@ -197,7 +197,7 @@ L00:
         Dim WKaidate As Integer
         Wd1 = 0
         Wd2 = 0
-        iix = True
+        AutoCalcRunning = True
         ' For any other Kaidate, WKaidate stays 0, so only floor-0 rows count. If there are none,
         ' no message is shown, but the fields are still cleared.
         If mh.Kaidate = 1 Then
@@ -237,7 +237,7 @@ L00:
             End If  '1-09
         End If  '1-09
 
-        iix = False
+        AutoCalcRunning = False
         Exit Sub
 
 L00:
@@ -279,7 +279,7 @@ L00:
             End If  '1-09
         End If  '1-09
 
-        iix = False
+        AutoCalcRunning = False
     End Sub
 
     Private Sub Button内壁長計算1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button内壁長計算1.Click
@@ -289,7 +289,7 @@ L00:
         Dim WKaidate As Integer
         Wd1 = 0
         Wd2 = 0
-        iix = True
+        AutoCalcRunning = True
         WKaidate = mh.Kaidate + 1
         For xi = 0 To mh.KabetyoCount - 1
             ' Counts only walls with 2 in column 7, unlike the exterior handlers, which count 1.
@@ -322,7 +322,7 @@ L00:
                 Groupベタ基礎.BackColor = System.Drawing.Color.FromArgb(230, 255, 230)  '1-09
             End If  '1-09
         End If  '1-09
-        iix = False
+        AutoCalcRunning = False
         Exit Sub
 
 L00:
@@ -358,6 +358,6 @@ L00:
                 Groupベタ基礎.BackColor = System.Drawing.Color.FromArgb(230, 255, 230)  '1-09
             End If  '1-09
         End If  '1-09
-        iix = False
+        AutoCalcRunning = False
     End Sub
 End Class

@@ -13,9 +13,9 @@ Partial Public Class maincad
         tohi = 0
         tnaga = 0
 
-        ' iix stays True while this handler rewrites the text boxes, so code that checks it skips
+        ' AutoCalcRunning stays True while this handler rewrites the text boxes, so code that checks it skips
         ' recalculation. Both exit paths reset it, so any new Exit Sub must reset it first.
-        iix = True      '表示中フラグセット
+        AutoCalcRunning = True      '表示中フラグセット
 
         ' Any other Kaidate leaves ikai at 0. Only rows whose column 0 equals ikai are then
         ' counted.
@@ -66,7 +66,7 @@ Partial Public Class maincad
                 Me.Groupベタ基礎.BackColor = Color.FromArgb(CType(CType(230, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(230, Byte), Integer))
             End If
         End If
-        iix = False '表示中フラグリセット
+        AutoCalcRunning = False '表示中フラグリセット
 
         Exit Sub
 
@@ -125,7 +125,7 @@ cont0:
                 Me.Groupベタ基礎.BackColor = Color.FromArgb(CType(CType(230, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(230, Byte), Integer))
             End If
         End If
-        iix = False  '表示中フラグリセット
+        AutoCalcRunning = False  '表示中フラグリセット
 
     End Sub
 
@@ -178,7 +178,7 @@ cont0:
         Me.Text外壁面積1.Text = Format(area0, ma.ml.kfa())
 
 
-        iix = True      '表示中フラグセット
+        AutoCalcRunning = True      '表示中フラグセット
 
         ' The area has changed, so the weights are cleared until they are recalculated.
         Me.Text外壁重量1.Text = ""
@@ -188,7 +188,7 @@ cont0:
             Me.Group外壁重量1.BackColor = Color.FromArgb(CType(CType(230, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(230, Byte), Integer))
         End If
 
-        iix = False       '表示中フラグリセット
+        AutoCalcRunning = False       '表示中フラグリセット
 
     End Sub
 
@@ -230,7 +230,7 @@ cont0:
         Me.Text外壁面積2.Text = Format(area0, ma.ml.kfa())
         '
 
-        iix = True      '表示中フラグセット
+        AutoCalcRunning = True      '表示中フラグセット
 
         Me.Text外壁重量2.Text = ""
         Me.Text外壁採用重量2.Text = ""
@@ -241,7 +241,7 @@ cont0:
         End If
 
 
-        iix = False       '表示中フラグリセット
+        AutoCalcRunning = False       '表示中フラグリセット
 
     End Sub
 
@@ -267,7 +267,7 @@ cont0:
         Me.Text内壁面積1.Text = Format(area, ma.ml.kfa())
 
 
-        iix = True      '表示中フラグセット
+        AutoCalcRunning = True      '表示中フラグセット
 
         Me.Text内壁重量1.Text = ""
         Me.Text内壁採用重量1.Text = ""
@@ -277,7 +277,7 @@ cont0:
         End If
 
 
-        iix = False       '表示中フラグリセット
+        AutoCalcRunning = False       '表示中フラグリセット
 
     End Sub
 
@@ -297,7 +297,7 @@ cont0:
         Me.Text内壁面積2.Text = Format(area, ma.ml.kfa())
 
 
-        iix = True      '表示中フラグセット
+        AutoCalcRunning = True      '表示中フラグセット
 
         Me.Text内壁重量2.Text = ""
         Me.Text内壁採用重量2.Text = ""
@@ -307,7 +307,7 @@ cont0:
         End If
 
 
-        iix = False       '表示中フラグリセット
+        AutoCalcRunning = False       '表示中フラグリセット
 
     End Sub
 
@@ -320,7 +320,7 @@ cont0:
         Dim wei0, wei1, wei2 As Single
         wei0 = 0 : wei1 = 0 : wei2 = 0
 
-        iix = True      '表示中フラグセット
+        AutoCalcRunning = True      '表示中フラグセット
 
 
         ' The area above the eaves is priced with the same four finishes and shown on its own in
@@ -355,11 +355,11 @@ cont0:
             Me.Group外壁重量1.BackColor = Color.FromKnownColor(KnownColor.Control)
         End If
 
-        ' toi and then tnj run before iix is reset.
-        Call toi()
-        Call tnj()
+        ' ClearJisinResultsForRecalc and then SumJitairyokuWeights run before AutoCalcRunning is reset.
+        Call ClearJisinResultsForRecalc()
+        Call SumJitairyokuWeights()
 
-        iix = False      '表示中フラグリセット
+        AutoCalcRunning = False      '表示中フラグリセット
 
         Me.GroupBox67.BackColor = Color.FromKnownColor(KnownColor.Control)
 
@@ -374,7 +374,7 @@ cont0:
         Dim wei0, wei1, wei2 As Single
         wei0 = 0 : wei1 = 0 : wei2 = 0
 
-        iix = True      '表示中フラグセット
+        AutoCalcRunning = True      '表示中フラグセット
 
         If Val(Me.Text軒上壁面積21.Text) > 0 Then    '入力されている場合
             MessageBox.Show(ma.ml.nfp(), ma.ml.ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
@@ -400,10 +400,10 @@ cont0:
             Me.Group外壁重量2.BackColor = Color.FromKnownColor(KnownColor.Control)
         End If
 
-        Call toi()
-        Call tnj()
+        Call ClearJisinResultsForRecalc()
+        Call SumJitairyokuWeights()
 
-        iix = False       '表示中フラグリセット
+        AutoCalcRunning = False       '表示中フラグリセット
 
         Me.GroupBox67.BackColor = Color.FromKnownColor(KnownColor.Control)
 
@@ -417,7 +417,7 @@ cont0:
 
         Dim wei As Single = 0
 
-        iix = True      '表示中フラグセット
+        AutoCalcRunning = True      '表示中フラグセット
 
         ' Inner walls use three finishes and have no opening term.
         wei = (Val(Me.Text内壁仕上重量11.Text) + Val(Me.Text内壁仕上重量12.Text) + Val(Me.Text内壁仕上重量13.Text)) * Val(Me.Text内壁面積1.Text)
@@ -431,10 +431,10 @@ cont0:
             Me.Group内壁重量1.BackColor = Color.FromKnownColor(KnownColor.Control)
         End If
 
-        Call toi()
-        Call tnj()
+        Call ClearJisinResultsForRecalc()
+        Call SumJitairyokuWeights()
 
-        iix = False      '表示中フラグリセット
+        AutoCalcRunning = False      '表示中フラグリセット
 
         Me.GroupBox67.BackColor = Color.FromKnownColor(KnownColor.Control)
 
@@ -448,7 +448,7 @@ cont0:
 
         Dim wei As Single = 0
 
-        iix = True      '表示中フラグセット
+        AutoCalcRunning = True      '表示中フラグセット
 
         wei = (Val(Me.Text内壁仕上重量21.Text) + Val(Me.Text内壁仕上重量22.Text) + Val(Me.Text内壁仕上重量23.Text)) * Val(Me.Text内壁面積2.Text)
 
@@ -461,10 +461,10 @@ cont0:
             Me.Group内壁重量2.BackColor = Color.FromKnownColor(KnownColor.Control)
         End If
 
-        Call toi()
-        Call tnj()
+        Call ClearJisinResultsForRecalc()
+        Call SumJitairyokuWeights()
 
-        iix = False       '表示中フラグリセット
+        AutoCalcRunning = False       '表示中フラグリセット
 
         Me.GroupBox67.BackColor = Color.FromKnownColor(KnownColor.Control)
 

@@ -8,7 +8,7 @@ Partial Public Class maincad
         ' menseki1 must start at 0 because each region's area is added to it.
         ibuf = 0 : ldan = 0 : sbuf = 0 : menseki1 = 0
 
-        iix = True  ' "自動計算中"フラグon
+        AutoCalcRunning = True  ' "自動計算中"フラグon
 
         ' Kaidate 0, 1, 2 selects level 1, 2, 3, which is both the level column matched in
         ' MensekiData and the 重床面積 index. Any other Kaidate leaves ldan 0, so no Select Case
@@ -111,7 +111,7 @@ Partial Public Class maincad
         End If
 
         ' Cleared here as well as at the end, because this path returns early.
-        iix = False ' "自動計算中"フラグoff
+        AutoCalcRunning = False ' "自動計算中"フラグoff
 
         Exit Sub
 
@@ -216,7 +216,7 @@ SkipMsg:
             End If
         End If
 
-        iix = False ' "自動計算中"フラグoff
+        AutoCalcRunning = False ' "自動計算中"フラグoff
     End Sub
 
     ' 「2F面積計算2」ボタンのClickイベントハンドラ
@@ -227,7 +227,7 @@ SkipMsg:
         ' menseki2 must start at 0 because each region's area is added to it.
         ddd = 0.0# : sbuf = 0.0# : menseki2 = 0 : akizuri = 0 : ldan = 0 : ibuf = 0
 
-        iix = True  ' "自動計算中"フラグon
+        AutoCalcRunning = True  ' "自動計算中"フラグon
 
         ' Here the level equals Kaidate, one below the level button 1 uses for the same Kaidate.
         ' Kaidate 0 leaves ldan 0, so no Select Case branch runs.
@@ -304,7 +304,7 @@ SkipMsg:
             End If
         End If
 
-        iix = False ' "自動計算中"フラグoff
+        AutoCalcRunning = False ' "自動計算中"フラグoff
 
         Exit Sub
 
@@ -392,7 +392,7 @@ SkipMsg:
             End If
         End If
 
-        iix = False ' "自動計算中"フラグoff
+        AutoCalcRunning = False ' "自動計算中"フラグoff
     End Sub
 
 End Class

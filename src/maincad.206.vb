@@ -16,7 +16,7 @@ Partial Public Class maincad
         Dim 面積計 As Double = 0
 
         ' Stays True for the whole calculation and is reset to False on both exit paths.
-        iix = True
+        AutoCalcRunning = True
 
         p98 = 1  '1(床)
 
@@ -74,7 +74,7 @@ Partial Public Class maincad
             End If
         End If
 
-        iix = False
+        AutoCalcRunning = False
 
         Exit Sub
 
@@ -181,7 +181,7 @@ lbl_flg:
             End If
         End If
 
-        iix = False
+        AutoCalcRunning = False
 
     End Sub
 
@@ -195,7 +195,7 @@ lbl_flg:
         Dim 床仕上値 As Single = 0
         Dim 小屋床値 As Single = 0
 
-        iix = True
+        AutoCalcRunning = True
 
         ' With Kaidate = 0 the weight uses two finish loads; otherwise a third finish load and an
         ' attic term are added. Each weight is (sum of finish loads + live load) x area, and the
@@ -275,12 +275,12 @@ lbl_flg:
             Me.Text床地震時重量1.Text = Format(床仕上値 + 小屋床値, ml.kfa)
         End If
 
-        ' toi and tnj run only after both the normal and the seismic weight fields have been
+        ' ClearJisinResultsForRecalc and SumJitairyokuWeights run only after both the normal and the seismic weight fields have been
         ' written.
-        toi()
-        tnj()
+        ClearJisinResultsForRecalc()
+        SumJitairyokuWeights()
 
-        iix = False
+        AutoCalcRunning = False
         Me.GroupBox67.BackColor = _
             System.Drawing.Color.FromKnownColor( _
             System.Drawing.KnownColor.Control)
@@ -296,7 +296,7 @@ lbl_flg:
         Dim 床仕上値 As Single = 0
         Dim 小屋床値 As Single = 0
 
-        iix = True
+        AutoCalcRunning = True
 
         ' Floor 2 uses two finish loads for Kaidate 0 and 1 and adds the third for any other
         ' Kaidate. There is no attic term here.
@@ -351,10 +351,10 @@ lbl_flg:
         End If
 
 
-        toi()
-        tnj()
+        ClearJisinResultsForRecalc()
+        SumJitairyokuWeights()
 
-        iix = False
+        AutoCalcRunning = False
         Me.GroupBox67.BackColor = _
             System.Drawing.Color.FromKnownColor( _
             System.Drawing.KnownColor.Control)
@@ -371,7 +371,7 @@ lbl_flg:
         Dim 小屋床値 As Single = 0
 
         ' Floor 3 always uses two finish loads and no attic term, whatever Kaidate is.
-        iix = True
+        AutoCalcRunning = True
 
         床仕上値 = (Val(Text床仕上重量31.Text) + _
                     Val(Text床仕上重量32.Text) + _
@@ -399,10 +399,10 @@ lbl_flg:
         小屋床値 = Fix(小屋床値 * 100 + 0.9) / 100
         Me.Text床地震時重量3.Text = Format(床仕上値, ml.kfa)
 
-        toi()
-        tnj()
+        ClearJisinResultsForRecalc()
+        SumJitairyokuWeights()
 
-        iix = False
+        AutoCalcRunning = False
 
         Me.GroupBox67.BackColor = _
             System.Drawing.Color.FromKnownColor( _
@@ -438,7 +438,7 @@ lbl_flg:
         Dim 面積積算 As Double = 0
         Dim 面積計 As Double = 0
 
-        iix = True
+        AutoCalcRunning = True
 
         ' The balcony code in column 0 depends on Kaidate: 1 uses 2 and 2 uses 3. Any other
         ' Kaidate leaves p98 at 0, so only segments coded 0 can match; if none do, neither
@@ -505,7 +505,7 @@ lbl_flg:
             Me.Groupバルコニー重量1.BackColor = _
                 System.Drawing.Color.FromArgb(230, 255, 230)
         End If
-        iix = False
+        AutoCalcRunning = False
 
         Exit Sub
 
@@ -583,7 +583,7 @@ lbl_flg:
             Me.Groupバルコニー重量1.BackColor = _
                 System.Drawing.Color.FromArgb(230, 255, 230)
         End If
-        iix = False
+        AutoCalcRunning = False
 
     End Sub
 

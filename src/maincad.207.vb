@@ -4,11 +4,11 @@ Partial Public Class maincad
     Private FFirst As Integer
     Private hsp As Integer
     Private hajimeP As Boolean
-    Private ishx As Integer
-    Private ishy As Integer
+    Private PrintableAreaXmm As Integer
+    Private PrintableAreaYmm As Integer
     Private FFNcopy As Object
-    Private ishw2 As Integer
-    Private ishh2 As Integer
+    Private PrintableAreaWidthMm As Integer
+    Private PrintableAreaHeightMm As Integer
     Private oyaSouhu As Integer
 
 #Region "バルコニー重量"
@@ -17,9 +17,9 @@ Partial Public Class maincad
         Dim temp As Single = 0
         Dim temp2 As Single = 0
 
-        ' iix stays True while the load and foundation checks below run, and is cleared only after
+        ' AutoCalcRunning stays True while the load and foundation checks below run, and is cleared only after
         ' they return.
-        iix = True
+        AutoCalcRunning = True
 
         'バルコニー重量を計算　’15/5/21
         If Radio積雪無.Checked = True Then
@@ -51,11 +51,11 @@ Partial Public Class maincad
 
         Textバル地震時重量1.Text = Format(temp, ml.kfa)
 
-        Call toi()
+        Call ClearJisinResultsForRecalc()
 
-        Call tnj()
+        Call SumJitairyokuWeights()
 
-        iix = False
+        AutoCalcRunning = False
 
         GroupBox67.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 
@@ -96,7 +96,7 @@ Partial Public Class maincad
             Exit Sub
         End If
 
-        iix = True
+        AutoCalcRunning = True
 
         temp = Val(Textベタ基礎外立厚.Text) * Val(Textベタ基礎外立高.Text) * Val(Textベタ基礎外立長.Text) * Val(Textベタ基礎コン重.Text)
         temp = Fix(temp * 100 + 0.9) / 10 ^ 2
@@ -125,9 +125,9 @@ Partial Public Class maincad
 
         If temp > 0 Then Groupベタ基礎.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 
-        Call tnj()
+        Call SumJitairyokuWeights()
 
-        iix = False
+        AutoCalcRunning = False
 
     End Sub
 
@@ -238,7 +238,7 @@ Partial Public Class maincad
 
         If temp > 0 Then Group布基礎重量.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 
-        Call tnj()
+        Call SumJitairyokuWeights()
 
     End Sub
 #End Region
@@ -343,14 +343,14 @@ Partial Public Class maincad
             End If
 
             PrintDocument1.DefaultPageSettings.PaperSize = 用紙選択List.SelectedItem
-            ishx = 0
-            ishy = 0
+            PrintableAreaXmm = 0
+            PrintableAreaYmm = 0
             ' PrintableArea is in hundredths of an inch, and × 0.254 turns it into millimetres: 25
             ' gives 6.35, stored as 6.
-            ishx = Math.Round(PrintDocument1.DefaultPageSettings.PrintableArea.X * 0.254, 0)
-            ishy = Math.Round(PrintDocument1.DefaultPageSettings.PrintableArea.Y * 0.254, 0)
-            ishw2 = Math.Round(PrintDocument1.DefaultPageSettings.PrintableArea.Width * 0.254, 0)
-            ishh2 = Math.Round(PrintDocument1.DefaultPageSettings.PrintableArea.Height * 0.254, 0)
+            PrintableAreaXmm = Math.Round(PrintDocument1.DefaultPageSettings.PrintableArea.X * 0.254, 0)
+            PrintableAreaYmm = Math.Round(PrintDocument1.DefaultPageSettings.PrintableArea.Y * 0.254, 0)
+            PrintableAreaWidthMm = Math.Round(PrintDocument1.DefaultPageSettings.PrintableArea.Width * 0.254, 0)
+            PrintableAreaHeightMm = Math.Round(PrintDocument1.DefaultPageSettings.PrintableArea.Height * 0.254, 0)
         Else
             If 用紙選択List.Items.Count > 0 Then
                 For i1 = 0 To 用紙選択List.Items.Count - 1
@@ -367,12 +367,12 @@ Partial Public Class maincad
             End If
 
             PrintDocument1.DefaultPageSettings.PaperSize = 用紙選択List.SelectedItem
-            ishx = 0
-            ishy = 0
-            ishx = Math.Round(PrintDocument1.DefaultPageSettings.PrintableArea.X * 0.254, 0)
-            ishy = Math.Round(PrintDocument1.DefaultPageSettings.PrintableArea.Y * 0.254, 0)
-            ishw2 = Math.Round(PrintDocument1.DefaultPageSettings.PrintableArea.Width * 0.254, 0)
-            ishh2 = Math.Round(PrintDocument1.DefaultPageSettings.PrintableArea.Height * 0.254, 0)
+            PrintableAreaXmm = 0
+            PrintableAreaYmm = 0
+            PrintableAreaXmm = Math.Round(PrintDocument1.DefaultPageSettings.PrintableArea.X * 0.254, 0)
+            PrintableAreaYmm = Math.Round(PrintDocument1.DefaultPageSettings.PrintableArea.Y * 0.254, 0)
+            PrintableAreaWidthMm = Math.Round(PrintDocument1.DefaultPageSettings.PrintableArea.Width * 0.254, 0)
+            PrintableAreaHeightMm = Math.Round(PrintDocument1.DefaultPageSettings.PrintableArea.Height * 0.254, 0)
         End If
 
         PrintDocument1.PrinterSettings.Copies = FFNcopy

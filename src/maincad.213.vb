@@ -31,7 +31,7 @@ Partial Public Class maincad
             Next i
             ' The display is refreshed only when at least one row on this floor was cleared.
             If num > 0 Then
-                tlq()
+                PackMensekiLineTables()
                 GamenSaihyoji()
             Else
                 MessageBox.Show(ml.NoWallLinesMessage, ml.InfoCaption, _
@@ -41,7 +41,7 @@ Partial Public Class maincad
         End If
     End Sub
 
-    Private Sub Button32_Click(sender As Object, e As EventArgs) Handles Button地耐力登録1.Click
+    Private Sub Button地耐力登録1_Click(sender As Object, e As EventArgs) Handles Button地耐力登録1.Click
         '地耐力登録ボタンクリック
 
     End Sub

@@ -7,7 +7,7 @@ Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' KabeGH_X and KabeGH_Y are indexed 0 to 7 in tnm.
+    ''' KabeGH_X and KabeGH_Y are indexed 0 to 7 in CheckYukaKukakuKabeGHWidths.
     ''' </summary>
     Private KabeGH_X(7) As Object
     Private KabeGH_Y(7) As Object
@@ -173,7 +173,7 @@ Partial Public Class maincad
     ''' Runs once for each GH_XY value (1 and 2) and each floor section, then shows at most four
     ''' messages once every pass is done.
     ''' </summary>
-    Private Sub tnm()
+    Private Sub CheckYukaKukakuKabeGHWidths()
         Dim Kaisu_Bak As Integer
 
         Dim Index As Integer

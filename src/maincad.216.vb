@@ -26,7 +26,7 @@ Partial Public Class maincad
     ''' Runs for all eight spec radios, on unchecking as well as checking. It highlights the checked
     ''' radio, records its number for the current WorkStyle, then refreshes or hides ListBox8.
     ''' </summary>
-    Private Sub __ncd8794ec80ef0a6bc51de1f8(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio壁仕様1.CheckedChanged, Radio壁仕様2.CheckedChanged, Radio壁仕様3.CheckedChanged, Radio壁仕様4.CheckedChanged, Radio壁仕様5.CheckedChanged, Radio壁仕様6.CheckedChanged, Radio壁仕様7.CheckedChanged, _
+    Private Sub Radio壁仕様1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio壁仕様1.CheckedChanged, Radio壁仕様2.CheckedChanged, Radio壁仕様3.CheckedChanged, Radio壁仕様4.CheckedChanged, Radio壁仕様5.CheckedChanged, Radio壁仕様6.CheckedChanged, Radio壁仕様7.CheckedChanged, _
              Radio壁仕様8.CheckedChanged
         ' Reset every radio first so that only the checked one ends up highlighted, whichever
         ' radio raised the event.
@@ -160,12 +160,12 @@ Partial Public Class maincad
 
             If mh.KabeNyuryokujiSiyouChk = True Then
 
-                ' The construction-method radio decides whether tfi or tfj refreshes the list.
+                ' The construction-method radio decides whether ListJikugumiKabeMemo or ListWakugumiKabeMemo refreshes the list.
                 ' When KabeNyuryokujiSiyouChk is False, ListBox8 is neither refreshed nor hidden.
                 If Radio軸組工法.Checked = True Then
-                    Call tfi()
+                    Call ListJikugumiKabeMemo()
                 Else
-                    Call tfj()
+                    Call ListWakugumiKabeMemo()
                 End If
             End If
             '土壁の場合は壁倍率チェックは全て無効のままに。

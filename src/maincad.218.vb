@@ -4,7 +4,7 @@ Partial Public Class maincad
     '履歴編集
 
     'メニュー作成
-    Private Sub tii()
+    Private Sub BuildYomikomiRirekiMenu()
         読込履歴ToolStripMenuItem.Enabled = False
         読込履歴01ToolStripMenuItem.Visible = False
         読込履歴02ToolStripMenuItem.Visible = False
@@ -154,7 +154,7 @@ Partial Public Class maincad
     End Sub
 
     '新規フォルダが追加された時（歴名と一致する場合を除いて）
-    Private Sub tlx()
+    Private Sub PushRirekiNameToTop()
 
         ' Moves RirekiName to the top and drops its older copy. Example: list A,B,C with
         ' RirekiName B gives B,A,C and a count of 3.
@@ -203,7 +203,7 @@ Partial Public Class maincad
 
 
     '読込履歴ファイルを読込む
-    Private Sub tno()
+    Private Sub LoadYomikomiRirekiFile()
 
         Dim i, j As Integer
 
@@ -269,10 +269,10 @@ ERR_:
 
 
     ''' <summary>
-    ''' Rewrites the file with the first KOJIFOLDACount entries, one per line from index 0. tno
+    ''' Rewrites the file with the first KOJIFOLDACount entries, one per line from index 0. LoadYomikomiRirekiFile
     ''' reads them back in the same order.
     ''' </summary>
-    Private Sub tnq()
+    Private Sub SaveYomikomiRirekiFile()
 
         Dim a1 As String = ""
         Dim a2 As String = ""
@@ -280,7 +280,7 @@ ERR_:
         Dim i1 As Integer = 0
         Dim return_value As Integer = 0
 
-        ' On any failure the partly written file is removed, so tno never reads a half-written
+        ' On any failure the partly written file is removed, so LoadYomikomiRirekiFile never reads a half-written
         ' list.
         On Error GoTo ERR_
 

@@ -7,7 +7,7 @@ Imports System.IO
 Partial Public Class maincad
     Inherits Form
 
-    Private irv As Date
+    Private LockFileDate As Date
 
 #Region "読込履歴 イベント"
 
@@ -105,7 +105,7 @@ Partial Public Class maincad
                             mh.KOJIFOLDA(kurikaeshi) = KojiFolderS(kurikaeshi)
                         Next
                     End If
-                    tii()
+                    BuildYomikomiRirekiMenu()
                     Exit Sub
                 Else
                     ' The UI stays disabled while the project loads. Any early exit added after
@@ -183,9 +183,9 @@ Partial Public Class maincad
 
                     Dim n As Date
                     n = Date.Now
-                    ' irv keeps only the date, parsed back from the long date string. The time of
+                    ' LockFileDate keeps only the date, parsed back from the long date string. The time of
                     ' day goes to KidoTime.
-                    irv = n.ToLongDateString
+                    LockFileDate = n.ToLongDateString
                     mh.KidoTime = n.ToLongTimeString
 
                     If YomikomiFileName = "" Then
@@ -203,7 +203,7 @@ Partial Public Class maincad
                         ' The lock holds three lines: host name, date and time. The host-name
                         ' comparison below reads the first line back as iqu(0).
                         PrintLine(iqa, mh.Hostname)
-                        PrintLine(iqa, irv)
+                        PrintLine(iqa, LockFileDate)
                         PrintLine(iqa, mh.KidoTime)
                         FileClose(iqa)
                         SetAttr(mh.YomikomiFileName, vbHidden)
@@ -326,7 +326,7 @@ bypass:
                     ' compared on three characters, and ml.npb and ml.npc share one loader.
                     If LCase(Strings.Right(FileName1, 4)) =
                      ml.nou Then
-                        tgx()
+                        LoadProjectFile()
                     ElseIf LCase(Strings.Right(FileName1, 4)) =
                        ml.npa Then
                         tgy()
@@ -343,7 +343,7 @@ bypass:
                         Timer2.Enabled = False
                     End If
 
-                    iok = False
+                    AutoSaveRunning = False
                     mh.HozonTime = 0
 
 #Region "履歴データドライブ"
@@ -396,15 +396,15 @@ bypass:
                         mh.sttvwxy = True
                         mh.stuwwxy = True
                     End If
-                    tlx()
-                    tii()
+                    PushRirekiNameToTop()
+                    BuildYomikomiRirekiMenu()
 
                     If mh.FormNameChk = False Then
                         Text = ml.nps & mh.Komoku(0)
                     Else
                         Text = (ml.nps & mh.FileName)
                     End If
-                    teo()
+                    DrawTokusyuKabeTable()
 
                     ' Only these controls are re-enabled here. The edit, grid-line, view and print
                     ' menus stay disabled as set above. The history menu returns only while
@@ -458,7 +458,7 @@ closeForm:
                 For kurikaeshi = 0 To mh.KOJIFOLDACount - 1
                     mh.KOJIFOLDA(kurikaeshi) = KojiFolderS(kurikaeshi)
                 Next
-                tii()
+                BuildYomikomiRirekiMenu()
         End Select
 
     End Sub

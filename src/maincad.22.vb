@@ -438,7 +438,7 @@ Partial Public Class maincad
         If ma.mh.FromZokuseiHensyu1 = 1 And ma.mh.GenTenSousaCHK = True Then
 
 
-            Call tli()
+            Call SnapPointByPointStyle()
             ma.mh.GenTenSousaX = Fix(DownUserX * 10) / 10
             ma.mh.GenTenSousaY = Fix(DownUserY * 10) / 10
             main_bord.Enabled = False
@@ -552,7 +552,7 @@ Partial Public Class maincad
 
     ''' <summary>
     ''' For each floor from 1 to TakakuYukaCount, collects the points of rows whose column 9 is the
-    ''' floor number and column 0 is 500, in row order. It then closes the polygon, calls tfo(), and
+    ''' floor number and column 0 is 500, in row order. It then closes the polygon, calls CalcPolygonAreaCentroid(), and
     ''' writes TakakuValue1 to 3 into columns 11 to 13 of those same rows.
     ''' </summary>
     Private Sub UpdateTakakuYukaData()
@@ -576,7 +576,7 @@ Partial Public Class maincad
                 End If
             Next lineIndex
 
-            ' A floor with no matching rows skips tfo() and keeps its old values in columns 11 to
+            ' A floor with no matching rows skips CalcPolygonAreaCentroid() and keeps its old values in columns 11 to
             ' 13.
             If ma.mh.TakakuCount <> 0 Then
                 ' Repeats the first point at the end. Example: a square of 4 rows gives
@@ -585,7 +585,7 @@ Partial Public Class maincad
                 ma.mh.TakakuX(ma.mh.TakakuCount) = ma.mh.TakakuX(1)
                 ma.mh.TakakuY(ma.mh.TakakuCount) = ma.mh.TakakuY(1)
 
-                tfo()
+                CalcPolygonAreaCentroid()
 
                 For lineIndex = 1 To ma.mh.LineCount
                     If ma.mh.CadData(lineIndex, 9) = yukaIndex And ma.mh.CadData(lineIndex, 0) = 500 Then

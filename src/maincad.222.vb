@@ -5,10 +5,10 @@ Partial Public Class maincad
     Dim jsWarning6 As Boolean
 
     ''' <summary>
-    ''' Snapshots the adopted weights and solar panel loads that jsKaze2 later compares. jsZyuryoOld
+    ''' Snapshots the adopted weights and solar panel loads that WarnSaiyoJuryoChanged later compares. jsZyuryoOld
     ''' must already hold at least 21 elements. Slots 17 to 20 are set to 0 and not filled here.
     ''' </summary>
-    Private Sub jsKaze()
+    Private Sub SnapshotSaiyoJuryo()
         Dim ix2 As Integer
 
         For ix2 = 0 To 20
@@ -39,11 +39,11 @@ Partial Public Class maincad
     End Sub
 
     ''' <summary>
-    ''' Compares each current field with the snapshot slot that jsKaze filled from it, in the same
+    ''' Compares each current field with the snapshot slot that SnapshotSaiyoJuryo filled from it, in the same
     ''' order. Val turns empty or non-numeric text into 0, so clearing a field counts as a change
     ''' from a non-zero value.
     ''' </summary>
-    Private Sub jsKaze2()
+    Private Sub WarnSaiyoJuryoChanged()
 
         If jsZyuryoOld(0) = Val(Text屋根採用重量1.Text) Then
         Else
@@ -129,14 +129,14 @@ Partial Public Class maincad
 Label_Jump_1:
         If Val(Text地耐力重量計.Text) = 0 Then
             jsWarning6 = False
-            Call jsKaze()
+            Call SnapshotSaiyoJuryo()
         Else
             jsWarning6 = True
             Call MessageBox.Show(ml.msc90a, ml.strAppname, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
         End If
     End Sub
 
-    Private Sub jsKaze3()
+    Private Sub CheckSyokeiJuryoBeforeCalc()
         Dim ix2 As Integer
         ix2 = 0
 
@@ -283,7 +283,7 @@ Label_Jump_5:
     ''' Checks that the floor areas Af entered in the breakdown match the storey labels. Any Kaidate
     ''' other than 0 or 1 is not checked.
     ''' </summary>
-    Private Sub jsKaze4()
+    Private Sub CheckUchiwakeAfMatchesKaidate()
 
         Dim dKanyuRyoritsu As Single = 0
         Dim zkanAf As Single = 0
@@ -333,7 +333,7 @@ Label_Jump_0:
     ''' Checks that the building's roof class agrees with the roof finish or roof specification.
     ''' These messages use the information icon, not the warning icon.
     ''' </summary>
-    Private Sub jsKaze5()
+    Private Sub CheckYaneClassMatchesSiage()
         Dim zstr0 As String
 
         If KeisanHoho = 11 Then

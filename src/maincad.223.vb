@@ -13,10 +13,10 @@ Partial Public Class maincad
         End If
 
         '初期値セット（デフォルトOFF)
-        If iix = False Then
+        If AutoCalcRunning = False Then
             ma.mh.建物重量デフォルト値()
 
-            toh()
+            ResetJisinResultsAndChiikiKeisu()
 
             ma.mh.柱負担検討7()
 
@@ -101,7 +101,7 @@ Partial Public Class maincad
 
         ' Unlike the detailed reset, this path loads its form values through mh.建物重量デフォルト値２ and does not
         ' copy storey heights into the bearing fields.
-        If iix = False Then
+        If AutoCalcRunning = False Then
             ma.mh.建物重量デフォルト値()
 
             ma.mh.建物重量デフォルト値２()
@@ -167,7 +167,7 @@ Partial Public Class maincad
     End Sub
 
     Private Sub 柱負担検討6初期化_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button柱小径負担初期化.Click
-        ' Here only Yes proceeds, and iix is not checked, so the reset runs whatever that flag
+        ' Here only Yes proceeds, and AutoCalcRunning is not checked, so the reset runs whatever that flag
         ' holds.
         If System.Windows.Forms.MessageBox.Show(ma.ml.noc, ma.ml.kfm, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.Yes Then
             ma.mh.柱負担検討6()

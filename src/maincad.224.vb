@@ -1,11 +1,11 @@
 Partial Public Class maincad
     Inherits Form
 
-    Dim ipm As String           '補助線延長メッセージ
-    Dim irt As String           '告示仕様
+    Dim SavedStatusText As String           '補助線延長メッセージ
+    Dim SelectedKokujiKabeText As String           '告示仕様
 
     ''' <summary>
-    ''' Fills the wall-spec fields from irt. irt comes from SelectedIndexChanged, so this handler
+    ''' Fills the wall-spec fields from SelectedKokujiKabeText. SelectedKokujiKabeText comes from SelectedIndexChanged, so this handler
     ''' only parses text and never reads the list itself.
     ''' </summary>
     Private Sub List告示壁倍率_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles List告示壁倍率.DoubleClick
@@ -29,15 +29,15 @@ Partial Public Class maincad
 
         ' VB string comparison treats Nothing as "", so this also exits when nothing has ever been
         ' selected.
-        If irt = "" Then
+        If SelectedKokujiKabeText = "" Then
             Exit Sub
         End If
 
         If Radio枠組壁工法.Checked = True Then
-            ' Keeps irt up to 3 characters past the start of njl. With njl at position 5, mj1 is
+            ' Keeps SelectedKokujiKabeText up to 3 characters past the start of njl. With njl at position 5, mj1 is
             ' characters 1 to 8. If njl is absent, InStr gives 0 and only the first 3 characters
             ' are kept.
-            mj1 = Strings.Left(irt, InStr(irt, ma.ml.njl) + 3)
+            mj1 = Strings.Left(SelectedKokujiKabeText, InStr(SelectedKokujiKabeText, ma.ml.njl) + 3)
             ' njm must occur in mj1. Otherwise the length is -1 and Left raises ArgumentException.
             mj2 = Strings.Left(mj1, InStr(mj1, ma.ml.njm) - 1)
             ' Unlike mj2, this keeps the njm marker itself. njn is then put in front of it.
@@ -79,20 +79,20 @@ Partial Public Class maincad
                 Text壁仕要素１.Text = mj2 & mj3 & ma.ml.njz
             End If
 
-            mj1 = Mid(irt, InStr(irt, ma.ml.njl) + 4)
+            mj1 = Mid(SelectedKokujiKabeText, InStr(SelectedKokujiKabeText, ma.ml.njl) + 4)
             ' Takes the text between that cut and the next nko, trimmed. nko must follow the cut,
             ' or Left gets -1 and raises.
             mj2 = Trim(Strings.Left(mj1, InStr(mj1, ma.ml.nko) - 1))
             Text壁仕要素２.Text = ma.ml.nkp & mj2
 
-            ' Uses the first nko in the whole of irt. Val reads only the leading number and gives
+            ' Uses the first nko in the whole of SelectedKokujiKabeText. Val reads only the leading number and gives
             ' 0 when there is none. For example, "2.5xyz" gives 2.5.
-            mj1 = Mid(irt, InStr(irt, ma.ml.nko) + 1)
+            mj1 = Mid(SelectedKokujiKabeText, InStr(SelectedKokujiKabeText, ma.ml.nko) + 1)
             Text壁仕倍率１.Text = Format(Val(mj1), ma.ml.kfa)
         Else
-            ' Keeps irt up to and including the first character of nkq. If nkq is absent, mj1 is
+            ' Keeps SelectedKokujiKabeText up to and including the first character of nkq. If nkq is absent, mj1 is
             ' empty, no key below matches, and element 1 stays empty.
-            mj1 = Strings.Left(irt, InStr(irt, ma.ml.nkq))
+            mj1 = Strings.Left(SelectedKokujiKabeText, InStr(SelectedKokujiKabeText, ma.ml.nkq))
 
             ' Two-level lookup: the outer key picks the group, the inner key picks the variant. In
             ' both levels the first match wins, so reordering branches changes results for entries
@@ -287,23 +287,23 @@ Partial Public Class maincad
             End If
 
             ' Takes the text after the first nkq up to the next nko. If nkq is absent, InStr gives
-            ' 0 and this reads from the start of irt. Unlike the other branch, no prefix is added.
-            mj1 = Mid(irt, InStr(irt, ma.ml.nkq) + 1)
+            ' 0 and this reads from the start of SelectedKokujiKabeText. Unlike the other branch, no prefix is added.
+            mj1 = Mid(SelectedKokujiKabeText, InStr(SelectedKokujiKabeText, ma.ml.nkq) + 1)
             mj2 = Trim(Strings.Left(mj1, InStr(mj1, ma.ml.nko) - 1))
             Text壁仕要素２.Text = mj2
 
-            mj1 = Mid(irt, InStr(irt, ma.ml.nko) + 1)
+            mj1 = Mid(SelectedKokujiKabeText, InStr(SelectedKokujiKabeText, ma.ml.nko) + 1)
             Text壁仕倍率１.Text = Format(Val(mj1), ma.ml.kfa)
         End If
     End Sub
 
     ''' <summary>
-    ''' Only stores the text. When the selection is cleared, SelectedItem is Nothing and irt keeps
+    ''' Only stores the text. When the selection is cleared, SelectedItem is Nothing and SelectedKokujiKabeText keeps
     ''' the previous entry.
     ''' </summary>
     Private Sub List告示壁倍率_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles List告示壁倍率.SelectedIndexChanged
         If List告示壁倍率.SelectedItem Is Nothing = False Then
-            irt = List告示壁倍率.SelectedItem.ToString
+            SelectedKokujiKabeText = List告示壁倍率.SelectedItem.ToString
         End If
     End Sub
 
@@ -383,13 +383,13 @@ Partial Public Class maincad
     ''' Shared by the menu item and Button分割延短.
     ''' </summary>
     Private Sub 補助線延長ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles 補助線延長ToolStripMenuItem.Click, Button分割延短.Click
-        ' On the first entry, ipm is empty and the current status text is saved. On later entries
-        ' the saved text is put back before saving again, so ipm keeps the text from before the
+        ' On the first entry, SavedStatusText is empty and the current status text is saved. On later entries
+        ' the saved text is put back before saving again, so SavedStatusText keeps the text from before the
         ' mode and never the mode prompt.
-        If ipm <> "" Then
-            ToolStripStatusLabel1.Text = ipm
+        If SavedStatusText <> "" Then
+            ToolStripStatusLabel1.Text = SavedStatusText
         End If
-        ipm = ToolStripStatusLabel1.Text
+        SavedStatusText = ToolStripStatusLabel1.Text
 
         If ma.mh.WorkSentakuSyile = 20 Then
             ToolStripStatusLabel1.Text = ma.ml.nji

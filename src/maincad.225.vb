@@ -1,15 +1,15 @@
 Partial Public Class maincad
     Inherits Form
 
-    Private iiy As ma.mh.mj
-    Private iiz As String
+    Private MainTabPageSwitcher As ma.mh.mj
+    Private SixByteCutText As String
 
-    Private Sub PC4DToolStripMenuItem_Click(ja As Object, jb As EventArgs) Handles 補助線連結ToolStripMenuItem.Click, Button分割角連結.Click
+    Private Sub 補助線連結ToolStripMenuItem_Click(ja As Object, jb As EventArgs) Handles 補助線連結ToolStripMenuItem.Click, Button分割角連結.Click
 
         ' Restore the saved status text before saving it again. Otherwise a second click would
         ' save the link-mode prompt as the text to return to.
-        If ipm <> "" Then ToolStripStatusLabel1.Text = ipm
-        ipm = ToolStripStatusLabel1.Text
+        If SavedStatusText <> "" Then ToolStripStatusLabel1.Text = SavedStatusText
+        SavedStatusText = ToolStripStatusLabel1.Text
 
         If ma.mh.WorkSentakuSyile = 20 Then
             ToolStripStatusLabel1.Text = ma.ml.njg()
@@ -45,33 +45,33 @@ Partial Public Class maincad
         ijb = 2
 
     End Sub
-    Private Sub tey()
+    Private Sub CutToSixBytes()
         Dim Retrunsin As String
         Retrunsin = ""
 
-        If iiz = "" Then Exit Sub
+        If SixByteCutText = "" Then Exit Sub
 
         Dim newstringbyte As Object
         newstringbyte = 6
         ' Strings of six bytes or fewer are left unchanged, and an empty string returns above.
-        If System.Text.Encoding.Default.GetByteCount(iiz) > newstringbyte Then
+        If System.Text.Encoding.Default.GetByteCount(SixByteCutText) > newstringbyte Then
             Dim Disp_i2 As Object, Byte_start2 As Object
             Byte_start2 = 0
-            ' Cuts iiz to at most six bytes in Encoding.Default without splitting a character.
+            ' Cuts SixByteCutText to at most six bytes in Encoding.Default without splitting a character.
             ' With characters of 1, 2, 2 and 2 bytes the running sums are 1, 3, 5, 7, so the cut
             ' falls before the fourth character and keeps 5 bytes. With four 2-byte characters the
             ' sum hits 6 exactly at the third, which is kept.
-            For Disp_i2 = 1 To Len(iiz) Step 1
-                Byte_start2 = Byte_start2 + System.Text.Encoding.Default.GetByteCount(Mid(iiz, Disp_i2, 1))
+            For Disp_i2 = 1 To Len(SixByteCutText) Step 1
+                Byte_start2 = Byte_start2 + System.Text.Encoding.Default.GetByteCount(Mid(SixByteCutText, Disp_i2, 1))
                 If Byte_start2 = newstringbyte Then
-                    Retrunsin = Strings.Left(iiz, Disp_i2)
+                    Retrunsin = Strings.Left(SixByteCutText, Disp_i2)
                     Exit For
                 ElseIf Byte_start2 > newstringbyte Then
-                    Retrunsin = Strings.Left(iiz, Disp_i2 - 1)
+                    Retrunsin = Strings.Left(SixByteCutText, Disp_i2 - 1)
                     Exit For
                 End If
             Next
-            iiz = Retrunsin
+            SixByteCutText = Retrunsin
         End If
     End Sub
     Private Sub 計算方法12_CheckedChanged(ja As Object, jb As EventArgs) Handles _
@@ -173,8 +173,8 @@ Partial Public Class maincad
             ma.mh.KeisanHoho = 11
             Radio計算方法11.BackColor = Color.FromArgb(192, 255, 255)
             Radio計算方法12.BackColor = Color.FromKnownColor(KnownColor.Control)
-            iiy.ChangeTabPageVisible(6, False)
-            iiy.ChangeTabPageVisible(7, True)
+            MainTabPageSwitcher.ChangeTabPageVisible(6, False)
+            MainTabPageSwitcher.ChangeTabPageVisible(7, True)
 
 
             GroupBox83.Enabled = True
@@ -269,7 +269,7 @@ Partial Public Class maincad
             Label67.Text = ma.ml.niy()
             Label67.BackColor = Color.FromKnownColor(KnownColor.Control)
 
-            iiy.ChangeTabPageVisible(6, True)   '軸組の場合のタブ
+            MainTabPageSwitcher.ChangeTabPageVisible(6, True)   '軸組の場合のタブ
             ' Three storeys are refused in this method, which falls back to two. This must follow
             ' the unconditional enable at the top of the handler.
             Radio３階建.Enabled = False
@@ -277,10 +277,10 @@ Partial Public Class maincad
                 Radio３階建.Checked = False
                 Radio２階建.Checked = True
             End If
-            tfv()  '金物チェック
+            出隅柱１階２階確認()  '金物チェック
 
             '2階建て２階床面積=0の時
-            If iix = False And ((ma.mh.Kaidate = 0 And ma.mh.SumYukaMenseki(1) = 0) Or ((ma.mh.Kaidate = 1 And ma.mh.SumYukaMenseki(1) = 0) And ma.mh.SumYukaMenseki(2) = 0)) Then
+            If AutoCalcRunning = False And ((ma.mh.Kaidate = 0 And ma.mh.SumYukaMenseki(1) = 0) Or ((ma.mh.Kaidate = 1 And ma.mh.SumYukaMenseki(1) = 0) And ma.mh.SumYukaMenseki(2) = 0)) Then
                 ' The counter still advances when the floor-area test holds. That keeps its parity
                 ' in step with the other branch.
                 iiv = iiv + 1
@@ -304,7 +304,7 @@ Partial Public Class maincad
                         Exit Sub
                     End If
                 Else
-                    If iix = False Then
+                    If AutoCalcRunning = False Then
                         Button必要壁量計算_Click(Button必要壁量計算, EventArgs.Empty) '必要壁量をクリア
                     End If
                 End If
@@ -333,7 +333,7 @@ Partial Public Class maincad
             ma.mh.KeisanHoho = 12
             Radio計算方法11.BackColor = Color.FromKnownColor(KnownColor.Control)
             Radio計算方法12.BackColor = Color.FromArgb(192, 255, 255)
-            iiy.ChangeTabPageVisible(6, False)
+            MainTabPageSwitcher.ChangeTabPageVisible(6, False)
 
             GroupBox115.Enabled = True
             RadioButton負担.Enabled = False
@@ -363,13 +363,13 @@ Partial Public Class maincad
             Label67.BackColor = Color.Cyan
 
             ''計算方法（構造）の場合タブを使用しない
-            iiy.ChangeTabPageVisible(4, False)
-            iiy.ChangeTabPageVisible(5, False)
-            iiy.ChangeTabPageVisible(6, False)
+            MainTabPageSwitcher.ChangeTabPageVisible(4, False)
+            MainTabPageSwitcher.ChangeTabPageVisible(5, False)
+            MainTabPageSwitcher.ChangeTabPageVisible(6, False)
 
 
             '2階建て２階床面積=0の時リターンさせる
-            If iix = False And ((ma.mh.Kaidate = 0 And ma.mh.SumYukaMenseki(1) = 0) Or ((ma.mh.Kaidate = 1 And ma.mh.SumYukaMenseki(1) = 0) And ma.mh.SumYukaMenseki(2) = 0)) Then
+            If AutoCalcRunning = False And ((ma.mh.Kaidate = 0 And ma.mh.SumYukaMenseki(1) = 0) Or ((ma.mh.Kaidate = 1 And ma.mh.SumYukaMenseki(1) = 0) And ma.mh.SumYukaMenseki(2) = 0)) Then
                 ' Same alternation as iiv. Here it only counts when the floor-area test holds, and
                 ' the second pass skips the rest of this branch and tft.
                 iiw = iiw + 1
@@ -413,22 +413,22 @@ Partial Public Class maincad
             If Dir(Fillpath, FileAttribute.Normal) = "" Then
                 MessageBox.Show(ma.ml.njf(), ma.ml.ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
             End If
-            tnu()  '//軒の出チェック
+            AskClearNokiData()  '//軒の出チェック
             If Check見上見下.Checked = True Then Check見上見下.Checked = False
 
         End If
 
         ' Only reached when no early Exit Sub above was taken.
-        tfw()
+        ApplySettingsTabs()
 
     End Sub
-    Private Sub tnu() '//軒の出チェック
+    Private Sub AskClearNokiData() '//軒の出チェック
 
         Dim aj, bj, ck As Integer
         aj = 0 : bj = 0 : ck = 0
 
-        ' The eave check is skipped whenever iix is set.
-        If iix = True Then Exit Sub
+        ' The eave check is skipped whenever AutoCalcRunning is set.
+        If AutoCalcRunning = True Then Exit Sub
 
         ' CadData rows run from 1 to LineCount. The prompt appears only if some row has kind 10
         ' with column 15 set to 1; otherwise the sub returns without asking.
@@ -449,7 +449,7 @@ NokiDataC:
 
             For aj = 1 To ma.mh.LineCount
                 If ma.mh.CadData(aj, 0) = 10 AndAlso ma.mh.CadData(aj, 15) = 1 Then
-                    ' ck records whether any row was cleared, so tll runs once and only after a
+                    ' ck records whether any row was cleared, so CompactDrawingTables runs once and only after a
                     ' change. Rows are zeroed in columns 0 to 15, not removed, and LineCount stays
                     ' the same.
                     ck = 1
@@ -458,10 +458,10 @@ NokiDataC:
                     Next
                 End If
             Next
-            If ck = 1 Then tll()
+            If ck = 1 Then CompactDrawingTables()
 
             ' ck is reused for the area table. Rows whose column 7 is 5 are zeroed in columns 0 to
-            ' 9, and tlq runs only if one was cleared.
+            ' 9, and PackMensekiLineTables runs only if one was cleared.
             ck = 0
             ' An empty area table ends the sub after the CAD rows have already been cleared.
             If ma.mh.MensekiCount = 0 Then Exit Sub
@@ -474,7 +474,7 @@ NokiDataC:
                     Next
                 End If
             Next
-            If ck = 1 Then tlq()
+            If ck = 1 Then PackMensekiLineTables()
 
 
         End If

@@ -7,7 +7,7 @@ Partial Public Class maincad
     ''' Warns when the column-load area labels differ from the largest values in mh.HasiraHutanData.
     ''' Only the first mismatch is reported, as a single warning.
     ''' </summary>
-    Private Sub tof()  '垂壁
+    Private Sub CheckHasiraHutanMensekiLabels()  '垂壁
 
         Dim Ｒ階掃出幅１FまたはＲ階腰窓幅１F, Ｒ階掃出幅２FまたはＲ階腰窓幅２F As Single
         Dim Ｒ階中間幅１FまたはＲ階袖壁幅１F, Ｒ階中間幅２FまたはＲ階袖壁幅２F As Single
@@ -90,7 +90,7 @@ Err:
     ''' Checks the roof, wall and 2F floor weights on the detailed column-load labels against either
     ''' the simple weights or the adopted weights.
     ''' </summary>
-    Private Sub tog()
+    Private Sub CheckSyosaiHasiraHutanJuryo()
         Dim Ｒ層屋根小屋長重量合計, OBJITEM As Single
 
 
@@ -158,7 +158,7 @@ Err:
     ''' Checks the R-layer subtotal, and the 2-layer subtotal when Kaidate is 1, against the sum of
     ''' their parts.
     ''' </summary>
-    Private Sub tla()
+    Private Sub CheckSyokeiJuryoLabels()
         Dim OBJITEM, Ｒ層屋根小屋長重量合計 As Single
 
         Ｒ層屋根小屋長重量合計 = 0

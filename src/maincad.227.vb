@@ -51,9 +51,9 @@ Partial Public Class maincad
             Exit Sub
         End If
 
-        Call toy()
+        Call CalcYukaMensekiPerStorey()
 
-        Call tgj()
+        Call RecalcSinseiMenseki()
 
         ' KeisanHoho 11 with the weight selection ticked reads the detailed weight inputs. Every
         ' other case reads the Label簡 figures.
@@ -164,8 +164,8 @@ Partial Public Class maincad
             wa0 = Val(Text建物地震地域係数.Text)
             wa1 = Val(Text建物地震地域係数性能.Text)
         Else
-            ' iix is True only while the zone-factor boxes are rewritten from here.
-            iix = True
+            ' AutoCalcRunning is True only while the zone-factor boxes are rewritten from here.
+            AutoCalcRunning = True
             wa0 = Val(Text建物地震地域係数.Text)
             wa1 = Val(Text建物地震地域係数性能.Text)
             ' For grade 1, only Z is clamped, and never below 1. For higher grades, the
@@ -188,7 +188,7 @@ Partial Public Class maincad
                     Text建物地震地域係数性能.Text = Format(wa1, ma.ml.kfa)
                 End If
             End If
-            iix = False
+            AutoCalcRunning = False
         End If
         Text建物地震地域係数.Text = Format(Val(Text建物地震地域係数.Text), ma.ml.kfa)
         Text建物地震地域係数性能.Text = Format(Val(Text建物地震地域係数性能.Text), ma.ml.kfa)

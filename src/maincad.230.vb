@@ -94,7 +94,7 @@ Partial Public Class maincad
         End If
     End Sub
 
-    Private Sub tky()
+    Private Sub CheckShortKabeAndRenkabe()
         Dim Chk1 As Boolean = False : Dim Chk2 As Boolean = False
         ' The loop starts at 1, so row 0 of CadData is never scanned.
         If mh.LineCount = 0 Then : Exit Sub : End If

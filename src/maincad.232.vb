@@ -53,9 +53,9 @@ Partial Public Class maincad
             m3 = mh.MaxWidthY1(2)
         End If
 
-        ' iix stays True through every field write below and is set back to False only at the end
+        ' AutoCalcRunning stays True through every field write below and is set back to False only at the end
         ' of this method.
-        iix = True  '起動中
+        AutoCalcRunning = True  '起動中
 
         ' Val gives 0 for a blank or non-numeric depth, so the snow calculation is skipped, but
         ' the stale results after lp0 are still cleared.
@@ -378,7 +378,7 @@ lp4:
                 GroupBox95.BackColor = Color.FromArgb(230, 255, 230)
             End If
         End If
-        iix = False  '起動中終了
+        AutoCalcRunning = False  '起動中終了
     End Sub
 
 End Class

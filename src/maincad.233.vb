@@ -52,8 +52,8 @@ Partial Public Class maincad
 
         ' Both totals are rebuilt after every section, so the order of the buttons does not
         ' matter.
-        Call toi()
-        Call tnk()
+        Call ClearJisinResultsForRecalc()
+        Call SumKanJitairyokuWeights()
     End Sub
 
     Private Sub Button簡１屋根重量計_Click(sender As Object, e As EventArgs) Handles Button簡１屋根重量計.Click
@@ -87,8 +87,8 @@ Partial Public Class maincad
 
         If (Val(Label簡１屋根重量.Text) > 0) Then Group簡１屋根.BackColor = Color.FromKnownColor(KnownColor.Control)
 
-        Call toi()
-        Call tnk()
+        Call ClearJisinResultsForRecalc()
+        Call SumKanJitairyokuWeights()
     End Sub
 
     Private Sub Button簡２壁重量計_Click(sender As Object, e As EventArgs) Handles Button簡２壁重量計.Click
@@ -132,8 +132,8 @@ Partial Public Class maincad
 
             If (Val(Label簡２壁重量.Text) > 0) Then Group簡２壁.BackColor = Color.FromKnownColor(KnownColor.Control)
 
-            Call toi()
-            Call tnk()
+            Call ClearJisinResultsForRecalc()
+            Call SumKanJitairyokuWeights()
         End If
     End Sub
 
@@ -171,8 +171,8 @@ Partial Public Class maincad
 
         If (Val(Label簡１壁重量.Text) > 0) Then Group簡１壁.BackColor = Color.FromKnownColor(KnownColor.Control)
 
-        Call toi()
-        Call tnk()
+        Call ClearJisinResultsForRecalc()
+        Call SumKanJitairyokuWeights()
     End Sub
 
     Private Sub Button簡２床重量計_Click(sender As Object, e As EventArgs) Handles Button簡２床重量計.Click
@@ -209,8 +209,8 @@ Partial Public Class maincad
             ' Only the second weight of the pair decides whether the section is marked finished.
             If (Val(Label簡２床地重量.Text) > 0) Then Group簡２床.BackColor = Color.FromKnownColor(KnownColor.Control)
 
-            Call toi()
-            Call tnk()
+            Call ClearJisinResultsForRecalc()
+            Call SumKanJitairyokuWeights()
         End If
     End Sub
 
@@ -231,8 +231,8 @@ Partial Public Class maincad
 
             If (Val(Label簡１床地重量.Text) > 0) Then Group簡１床.BackColor = Color.FromKnownColor(KnownColor.Control)
 
-            Call toi()
-            Call tnk()
+            Call ClearJisinResultsForRecalc()
+            Call SumKanJitairyokuWeights()
         End If
     End Sub
 
@@ -254,8 +254,8 @@ Partial Public Class maincad
 
             If (Val(Label簡２バ地重量.Text) > 0) Then Group簡２バ.BackColor = Color.FromKnownColor(KnownColor.Control)
 
-            Call toi()
-            Call tnk()
+            Call ClearJisinResultsForRecalc()
+            Call SumKanJitairyokuWeights()
         End If
     End Sub
 
@@ -333,7 +333,7 @@ Partial Public Class maincad
         If (w > 0) Then Group簡ベタ基礎.BackColor = Color.FromKnownColor(KnownColor.Control)
 
         ' Only the second total is refreshed here.
-        Call tnk()
+        Call SumKanJitairyokuWeights()
     End Sub
 
 End Class

@@ -147,7 +147,7 @@ true2:
     ''' </summary>
     Private Sub Text簡Ｒ床梁幅_TextChanged(sender As Object, e As System.EventArgs) Handles Text簡Ｒ積雪荷重.TextChanged, Text簡Ｒ断熱荷重.TextChanged, Text簡Ｒ太陽荷重.TextChanged, Text簡Ｒ屋根荷重.TextChanged, Text簡Ｒ屋根面積.TextChanged
 
-        If iix = True Then Exit Sub
+        If AutoCalcRunning = True Then Exit Sub
 
         Text簡Ｒ荷重合計.Text = ""
         Label簡Ｒ屋根重量.Text = ""
@@ -184,7 +184,7 @@ true2:
     Private Sub Text簡Ｒ小屋束幅_TextChanged(sender As Object, e As System.EventArgs) Handles Text簡Ｒ小屋地積載.TextChanged, Text簡Ｒ小屋長積載.TextChanged, Text簡Ｒ小屋荷重.TextChanged, Text簡Ｒ小屋面積.TextChanged
         ' 簡易入力　Ｒ階小屋束 ＞ 積載荷重
 
-        If iix = True Then Exit Sub
+        If AutoCalcRunning = True Then Exit Sub
 
         Text簡Ｒ荷重合計.Text = ""
         Label簡Ｒ屋根重量.Text = ""
@@ -225,7 +225,7 @@ true2:
     Private Sub Text簡２外壁面積_TextChanged(sender As Object, e As System.EventArgs) Handles Text簡２壁開荷重.TextChanged, Text簡２壁断荷重.TextChanged, Text簡２内荷重.TextChanged, Text簡２外荷重.TextChanged, Text簡２壁床面積.TextChanged
         ' 簡易入力　２階外壁 ＞ 積載荷重
 
-        If iix = True Then Exit Sub
+        If AutoCalcRunning = True Then Exit Sub
 
         Text簡２壁荷重計.Text = ""
         Label簡２壁重量.Text = ""
@@ -262,7 +262,7 @@ true2:
     Private Sub Text簡２床根太幅_TextChanged(sender As Object, e As System.EventArgs) Handles Text簡２床地積載.TextChanged, Text簡２床長積載.TextChanged, Text簡２床荷重.TextChanged, Text簡２床面積.TextChanged
         ' 簡易入力　２階床根太 ＞ 積載荷重
 
-        If iix = True Then Exit Sub
+        If AutoCalcRunning = True Then Exit Sub
 
         Text簡２床長荷重計.Text = ""
         Label簡２床長重量.Text = ""
@@ -314,7 +314,7 @@ true2:
     Private Sub Text簡２バ面積_TextChanged(sender As Object, e As System.EventArgs) Handles Text簡２バ面積.TextChanged, Text簡２バ地積載.TextChanged, Text簡２バ長積載.TextChanged, Text簡２バ荷重.TextChanged, Text簡２バ積雪荷重2.TextChanged, Text簡２バ積雪荷重1.TextChanged
         ' 簡易入力　２階ベランダ梁間 ＞ 積載荷重
 
-        If iix = True Then Exit Sub
+        If AutoCalcRunning = True Then Exit Sub
 
         Text簡２バ長積荷重計.Text = ""
         Label簡２バ長重量.Text = ""
@@ -351,7 +351,7 @@ true2:
     ''' </summary>
     Private Sub Text簡１床梁幅_TextChanged(sender As Object, e As System.EventArgs) Handles Text簡１屋根面積.TextChanged, Text簡１積雪荷重.TextChanged, Text簡１断熱荷重.TextChanged, Text簡１太陽荷重.TextChanged, Text簡１屋根荷重.TextChanged
 
-        If iix = True Then Exit Sub
+        If AutoCalcRunning = True Then Exit Sub
 
         Text簡１荷重合計.Text = ""
         Label簡１屋根重量.Text = ""
@@ -388,7 +388,7 @@ true2:
     Private Sub Text簡１小屋束幅_TextChanged(sender As Object, e As System.EventArgs) Handles Text簡１小屋地積載.TextChanged, Text簡１小屋長積載.TextChanged, Text簡１小屋荷重.TextChanged, Text簡１小屋面積.TextChanged
         ' 簡易入力　１階小屋束 ＞ 積載荷重
 
-        If iix = True Then Exit Sub
+        If AutoCalcRunning = True Then Exit Sub
 
         Text簡１荷重合計.Text = ""
         Label簡１屋根重量.Text = ""
@@ -426,7 +426,7 @@ true2:
     Private Sub Text簡１外壁面積_TextChanged(sender As Object, e As System.EventArgs) Handles Text簡１壁床面積.TextChanged, Text簡１壁開荷重.TextChanged, Text簡１壁断荷重.TextChanged, Text簡１内荷重.TextChanged, Text簡１外荷重.TextChanged
         ' 簡易入力　１階外壁 ＞ 積載荷重
 
-        If iix = True Then Exit Sub
+        If AutoCalcRunning = True Then Exit Sub
 
         Text簡１壁荷重計.Text = ""
         Label簡１壁重量.Text = ""
@@ -459,7 +459,7 @@ true2:
     Private Sub Text簡１床根太幅_TextChanged(sender As Object, e As System.EventArgs) Handles Text簡１床面積.TextChanged, Text簡１床地積載.TextChanged, Text簡１床長積載.TextChanged, Text簡１床荷重.TextChanged
         ' 簡易入力　１階床根太 ＞ 積載荷重
 
-        If iix = True Then Exit Sub
+        If AutoCalcRunning = True Then Exit Sub
 
         Text簡１床長荷重計.Text = ""
         Label簡１床長重量.Text = ""
@@ -510,7 +510,7 @@ true2:
     ''' Has no Handles clause, so this runs only where it is attached with AddHandler.
     ''' </summary>
     Private Sub Text屋根単位重量1_TextChanged(sender As Object, e As System.EventArgs)
-        If iix = True Then Exit Sub
+        If AutoCalcRunning = True Then Exit Sub
 
         Text屋根単位重量1.Text = ""
         Text屋根地震時単位重量1.Text = ""
@@ -555,7 +555,7 @@ true2:
     Private Sub Text屋根面積1_TextChanged(sender As Object, e As System.EventArgs)
         ' Ｒ面積・Ｒ積雪荷重・Ｒ断熱荷重・Ｒ太陽荷重・Ｒ屋根荷重
 
-        If iix = True Then Exit Sub
+        If AutoCalcRunning = True Then Exit Sub
 
         Text屋根面積1.Text = ""
         Label屋根重量1.Text = ""
@@ -601,7 +601,7 @@ true2:
     Private Sub Text太陽Ｐ重量1_TextChanged(sender As Object, e As System.EventArgs)
         ' 太陽Ｐ重量
 
-        If iix = True Then Exit Sub
+        If AutoCalcRunning = True Then Exit Sub
 
         Text太陽Ｐ重量1.Text = ""
         Label屋根重量1.Text = ""
@@ -643,7 +643,7 @@ true2:
     Private Sub Text小屋裏重量1_TextChanged(sender As Object, e As System.EventArgs)
         ' 小屋裏重量1 _TextChanged
 
-        If iix = True Then Exit Sub
+        If AutoCalcRunning = True Then Exit Sub
 
         Text小屋裏重量1.Text = ""
         Text小屋裏地震時重量1.Text = ""
@@ -688,7 +688,7 @@ true2:
         ' 外壁開口率1～外壁開口面積1 _TextChanged
         ' 外壁長1～外壁仕上重量14 _TextChanged
 
-        If iix = True Then Exit Sub
+        If AutoCalcRunning = True Then Exit Sub
 
         Text外壁重量1.Text = ""
         Text外壁採用重量1.Text = ""
@@ -726,7 +726,7 @@ true2:
     Private Sub Text内壁重量13_TextChanged(sender As Object, e As System.EventArgs) Handles Text内壁仕上重量13.TextChanged, Text内壁仕上重量12.TextChanged, Text内壁仕上重量11.TextChanged, Text内壁開口率1.TextChanged, Text内壁長1.TextChanged, Text内壁面積1.TextChanged
         ' 内壁仕上重量13～下段 _TextChanged
 
-        If iix = True Then Exit Sub
+        If AutoCalcRunning = True Then Exit Sub
 
         Text内壁重量1.Text = ""
         Text内壁採用重量1.Text = ""

@@ -7,7 +7,7 @@ Partial Public Class maincad
     ''' 13 clear the fields ending in 2 and 3.
     ''' </summary>
     Private Sub Text床仕上重量11_Changed(sender As Object, e As EventArgs) Handles Text床仕上重量11.TextChanged, Text床仕上重量12.TextChanged, Text床仕上重量13.TextChanged, Text床面積1.TextChanged, Text床積載荷重1.TextChanged, Text床地震時積載荷重1.TextChanged
-        If iix = True Then Exit Sub
+        If AutoCalcRunning = True Then Exit Sub
 
         Text床重量1.Text = ""
         Text床地震時重量1.Text = ""
@@ -53,7 +53,7 @@ Partial Public Class maincad
     ''' adopted weight.
     ''' </summary>
     Private Sub Textバル仕上重量11_Changed(sender As Object, e As EventArgs) Handles Textバル面積1.TextChanged, Textバル積載1.TextChanged, Textバル荷重1.TextChanged, Textバル地震時積載1.TextChanged, Textバル断熱荷重1.TextChanged, Textバル積雪荷重1.TextChanged
-        If iix = True Then Exit Sub
+        If AutoCalcRunning = True Then Exit Sub
 
         Textバル重量1.Text = ""
         Textバル地震時重量1.Text = ""
@@ -89,7 +89,7 @@ Partial Public Class maincad
     ''' Besides the roof results ending in 2, it blanks Text屋根単位重量2 and Text屋根地震時単位重量2.
     ''' </summary>
     Private Sub Text屋根単位重量12_Changed(sender As Object, e As EventArgs)
-        If iix = True Then Exit Sub
+        If AutoCalcRunning = True Then Exit Sub
 
         Text屋根単位重量2.Text = ""
         Text屋根地震時単位重量2.Text = ""
@@ -126,7 +126,7 @@ Partial Public Class maincad
     ''' Label屋根重量2 and the roof weights ending in 2.
     ''' </summary>
     Private Sub Text屋根面積12_Changed(sender As Object, e As EventArgs)
-        If iix = True Then Exit Sub
+        If AutoCalcRunning = True Then Exit Sub
 
         Text屋根面積2.Text = ""
         Label屋根重量2.Text = ""
@@ -162,7 +162,7 @@ Partial Public Class maincad
     ''' they are shown together in Group屋根重量2.
     ''' </summary>
     Private Sub Text太陽Ｐ重量12_Changed(sender As Object, e As EventArgs)
-        If iix = True Then Exit Sub
+        If AutoCalcRunning = True Then Exit Sub
 
         Text太陽Ｐ重量2.Text = ""
         Label屋根重量2.Text = ""
@@ -198,7 +198,7 @@ Partial Public Class maincad
     ''' along with the roof weights, since all share Group屋根重量2.
     ''' </summary>
     Private Sub Text小屋裏重量12_Changed(sender As Object, e As EventArgs)
-        If iix = True Then Exit Sub
+        If AutoCalcRunning = True Then Exit Sub
 
         Text小屋裏重量2.Text = ""
         Text小屋裏地震時重量2.Text = ""
@@ -235,7 +235,7 @@ Partial Public Class maincad
     ''' Text外壁採用重量2.
     ''' </summary>
     Private Sub Text外壁仕上重量12_Changed(sender As Object, e As EventArgs) Handles Text外壁開口面積2.TextChanged, Text外壁面積2.TextChanged, Text外壁長2.TextChanged, Text外壁開口率2.TextChanged, Text外壁仕上重量21.TextChanged, Text外壁仕上重量22.TextChanged, Text外壁仕上重量23.TextChanged, Text外壁仕上重量24.TextChanged
-        If iix = True Then Exit Sub
+        If AutoCalcRunning = True Then Exit Sub
 
         Text外壁重量2.Text = ""
         Text外壁採用重量2.Text = ""
@@ -268,7 +268,7 @@ Partial Public Class maincad
     ''' there is no seismic field for inner walls in this list.
     ''' </summary>
     Private Sub Text内壁仕上重量12_Changed(sender As Object, e As EventArgs) Handles Text内壁面積2.TextChanged, Text内壁長2.TextChanged, Text内壁開口率2.TextChanged, Text内壁仕上重量21.TextChanged, Text内壁仕上重量22.TextChanged, Text内壁仕上重量23.TextChanged
-        If iix = True Then Exit Sub
+        If AutoCalcRunning = True Then Exit Sub
 
         Text内壁重量2.Text = ""
         Text内壁採用重量2.Text = ""
@@ -301,7 +301,7 @@ Partial Public Class maincad
     ''' ending in 2.
     ''' </summary>
     Private Sub Text床仕上重量12_Changed(sender As Object, e As EventArgs) Handles Text床面積2.TextChanged, Text床地震時積載荷重2.TextChanged, Text床積載荷重2.TextChanged, Text床仕上重量21.TextChanged, Text床仕上重量22.TextChanged, Text床仕上重量23.TextChanged
-        If iix = True Then Exit Sub
+        If AutoCalcRunning = True Then Exit Sub
 
         Text床重量2.Text = ""
         Text床地震時重量2.Text = ""
@@ -334,7 +334,7 @@ Partial Public Class maincad
     ''' バル inputs ending in 2 blank the matching results. The flag goes on Groupバルコニー重量2.
     ''' </summary>
     Private Sub Textバル仕上重量12_Changed(sender As Object, e As EventArgs) Handles Textバル面積2.TextChanged, Textバル積載2.TextChanged, Textバル荷重2.TextChanged, Textバル地震時積載2.TextChanged, Textバル断熱荷重2.TextChanged, Textバル積雪荷重2.TextChanged
-        If iix = True Then Exit Sub
+        If AutoCalcRunning = True Then Exit Sub
 
         Textバル重量2.Text = ""
         Textバル地震時重量2.Text = ""
@@ -368,7 +368,7 @@ Partial Public Class maincad
     ''' the two blank lists in step.
     ''' </summary>
     Private Sub Text屋根単位重量13_Changed(sender As Object, e As EventArgs)
-        If iix = True Then Exit Sub
+        If AutoCalcRunning = True Then Exit Sub
 
         Text屋根単位重量3.Text = ""
         Text屋根地震時単位重量3.Text = ""
@@ -404,7 +404,7 @@ Partial Public Class maincad
     ''' No Handles clause. This mirrors Text屋根面積12_Changed for the fields ending in 3.
     ''' </summary>
     Private Sub Text屋根面積13_Changed(sender As Object, e As EventArgs)
-        If iix = True Then Exit Sub
+        If AutoCalcRunning = True Then Exit Sub
 
         Text屋根面積3.Text = ""
         Label屋根重量3.Text = ""
@@ -440,7 +440,7 @@ Partial Public Class maincad
     ''' No Handles clause. This mirrors Text太陽Ｐ重量12_Changed for the fields ending in 3.
     ''' </summary>
     Private Sub Text太陽Ｐ重量13_Changed(sender As Object, e As EventArgs)
-        If iix = True Then Exit Sub
+        If AutoCalcRunning = True Then Exit Sub
 
         Text太陽Ｐ重量3.Text = ""
         Label屋根重量3.Text = ""
@@ -475,7 +475,7 @@ Partial Public Class maincad
     ''' No Handles clause. This mirrors Text小屋裏重量12_Changed for the fields ending in 3.
     ''' </summary>
     Private Sub Text小屋裏重量13_Changed(sender As Object, e As EventArgs)
-        If iix = True Then Exit Sub
+        If AutoCalcRunning = True Then Exit Sub
 
         Text小屋裏重量3.Text = ""
         Text小屋裏地震時重量3.Text = ""
@@ -511,7 +511,7 @@ Partial Public Class maincad
     ''' This mirrors Text外壁仕上重量12_Changed for the eight outer-wall inputs ending in 3.
     ''' </summary>
     Private Sub Text外壁仕上重量13_Changed(sender As Object, e As EventArgs) Handles Text外壁開口面積3.TextChanged, Text外壁面積3.TextChanged, Text外壁長3.TextChanged, Text外壁開口率3.TextChanged, Text外壁仕上重量31.TextChanged, Text外壁仕上重量32.TextChanged, Text外壁仕上重量33.TextChanged, Text外壁仕上重量34.TextChanged
-        If iix = True Then Exit Sub
+        If AutoCalcRunning = True Then Exit Sub
 
         Text外壁重量3.Text = ""
         Text外壁採用重量3.Text = ""
@@ -544,7 +544,7 @@ Partial Public Class maincad
     ''' not matter; the same blanking runs for any of the six.
     ''' </summary>
     Private Sub Text内壁仕上重量13_Changed(sender As Object, e As EventArgs) Handles Text内壁面積3.TextChanged, Text内壁長3.TextChanged, Text内壁開口率3.TextChanged, Text内壁仕上重量33.TextChanged, Text内壁仕上重量31.TextChanged, Text内壁仕上重量32.TextChanged
-        If iix = True Then Exit Sub
+        If AutoCalcRunning = True Then Exit Sub
 
         Text内壁重量3.Text = ""
         Text内壁採用重量3.Text = ""
@@ -576,7 +576,7 @@ Partial Public Class maincad
     ''' This mirrors Text床仕上重量12_Changed for the floor inputs ending in 3.
     ''' </summary>
     Private Sub Text床仕上重量13_Changed(sender As Object, e As EventArgs) Handles Text床面積3.TextChanged, Text床地震時積載荷重3.TextChanged, Text床積載荷重3.TextChanged, Text床仕上重量31.TextChanged, Text床仕上重量32.TextChanged, Text床仕上重量33.TextChanged
-        If iix = True Then Exit Sub
+        If AutoCalcRunning = True Then Exit Sub
 
         Text床重量3.Text = ""
         Text床地震時重量3.Text = ""

@@ -17,7 +17,7 @@ Partial Public Class maincad
     ''' treat as no choice and use to clear the related load fields. The handlers match on item
     ''' text, not index.
     ''' </summary>
-    Private Sub toj()
+    Private Sub FillHasiraHutanSpecLists()
         Me.Text柱負担床荷重.Text = ma.ml.nff
         Me.Text柱負担床積載1.Text = ma.ml.ncy
         Me.Text柱負担床積載2.Text = ma.ml.nar
@@ -340,9 +340,9 @@ Partial Public Class maincad
         '-------------------------------------------------------------------------------
         If ma.mh.建物重量選択3Chk = 3 Then
         Else
-            ' Recalculation runs only when 建物重量選択3Chk is not 3 and iix is False. Every selection
+            ' Recalculation runs only when 建物重量選択3Chk is not 3 and AutoCalcRunning is False. Every selection
             ' handler here ends with this same gate.
-            If Me.iix = False Then ma.mh.柱負担検討4()
+            If Me.AutoCalcRunning = False Then ma.mh.柱負担検討4()
         End If
 
     End Sub
@@ -376,7 +376,7 @@ Partial Public Class maincad
 
         If ma.mh.建物重量選択3Chk = 3 Then
         Else
-            If Me.iix = False Then ma.mh.柱負担検討4()
+            If Me.AutoCalcRunning = False Then ma.mh.柱負担検討4()
         End If
 
 
@@ -421,7 +421,7 @@ Partial Public Class maincad
 
         If ma.mh.建物重量選択3Chk = 3 Then
         Else
-            If Me.iix = False Then ma.mh.柱負担検討4()
+            If Me.AutoCalcRunning = False Then ma.mh.柱負担検討4()
         End If
 
 
@@ -442,7 +442,7 @@ Partial Public Class maincad
 
         If ma.mh.建物重量選択3Chk = 3 Then
         Else
-            If Me.iix = False Then ma.mh.柱負担検討4()
+            If Me.AutoCalcRunning = False Then ma.mh.柱負担検討4()
         End If
 
     End Sub
@@ -468,7 +468,7 @@ Partial Public Class maincad
 
         If ma.mh.建物重量選択3Chk = 3 Then
         Else
-            If Me.iix = False Then ma.mh.柱負担検討4()
+            If Me.AutoCalcRunning = False Then ma.mh.柱負担検討4()
         End If
 
     End Sub

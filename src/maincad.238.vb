@@ -70,11 +70,11 @@ Partial Public Class maincad
             Text柱負担Z.Text = ma.ml.lwf()
         End If
 
-        ' iix is True only while this handler rewrites the Z text.
-        iix = True
+        ' AutoCalcRunning is True only while this handler rewrites the Z text.
+        AutoCalcRunning = True
         KANPUN = CSng(Val(Text柱負担Z.Text))
         Text柱負担Z.Text = Format(KANPUN, ma.ml.kfa())       '04/14
-        iix = False
+        AutoCalcRunning = False
 
         ' Set only after all input checks pass.
         ma.mh.HozonCHK = True

@@ -21,9 +21,9 @@ Partial Public Class maincad
         ' run only when their totals are above zero.
         If ma.mh.KeisanHoho = 11 Then
 
-            If Val(Label小計重量R層.Text) > 0 Then tla()
-            If Val(Label詳細柱負担Ｒ階屋根重量.Text) > 0 Then tog()
-            tof()
+            If Val(Label小計重量R層.Text) > 0 Then CheckSyokeiJuryoLabels()
+            If Val(Label詳細柱負担Ｒ階屋根重量.Text) > 0 Then CheckSyosaiHasiraHutanJuryo()
+            CheckHasiraHutanMensekiLabels()
         End If
         ' The six flags are set only while HozonCHK is True and are never cleared here. The same
         ' copy is repeated at the end, after the branch methods have run.
@@ -37,12 +37,12 @@ Partial Public Class maincad
         End If
         ' Tabs are matched by their caption text, so each caption must equal its string exactly.
         If Me.TabControl1.SelectedTab.Text = ma.ml.pgi Then
-            tkx()
+            CheckJisinKaberyoKeisuCopied()
             Panel設計概要.Select()
             Panel設計概要.Focus()
 
         ElseIf Me.TabControl1.SelectedTab.Text = ma.ml.pgj Then
-            tkx()
+            CheckJisinKaberyoKeisuCopied()
             Panel性能表示.Focus()
 
         ElseIf Me.TabControl1.SelectedTab.Text = ma.ml.pgk Then
@@ -63,19 +63,19 @@ RecalcFloorArea:
             Application.DoEvents()
             ProgressBar進捗.Value = 10
             ' These calls run in this fixed order. The progress values only drive the bar.
-            toy()
+            CalcYukaMensekiPerStorey()
             ProgressBar進捗.Value = 20
-            tgj()
+            RecalcSinseiMenseki()
             ProgressBar進捗.Value = 50
-            tch()
+            CalcJusikuKoyaMenseki()
             ProgressBar進捗.Value = 60
-            tci()
+            CalcJusikuBalMenseki()
             ProgressBar進捗.Value = 80
-            tcj()
+            AddJusikuBalKaku3Menseki()
             ProgressBar進捗.Value = 100
-            tcn()
+            RebuildJusokuMenseki()
             ProgressBar進捗.Value = 100
-            tgk()
+            FillKaberituMenseki()
             ProgressBar進捗.Value = 100
 
             Panel進捗.Visible = False
@@ -116,7 +116,7 @@ ShowFloorArea:
                     End If
                 End If
             End If
-            tkx()
+            CheckJisinKaberyoKeisuCopied()
             GroupBox49.Visible = True
             Group壁率比面積.Visible = True
             Panel床面積.Focus()
@@ -136,7 +136,7 @@ ShowFloorArea:
             End If
             LabelＮ値倍率計.Enabled = True
             Label336.Enabled = True
-            teo()
+            DrawTokusyuKabeTable()
             Panel壁仕様設定.Top = 70
             ' The panel is centred with a 3-pixel shift left. For example, a 1000-wide form and a
             ' 700-wide panel give (300 / 2) - 3 = 147.
@@ -155,10 +155,10 @@ ShowFloorArea:
                 CheckＮ値用倍率.Visible = True
             End If
             壁仕様禁止文字確認()
-            tkx()
+            CheckJisinKaberyoKeisuCopied()
             Picture特殊壁.Focus()
         ElseIf Me.TabControl1.SelectedTab.Text = ma.ml.pgp Then
-            tkx()
+            CheckJisinKaberyoKeisuCopied()
         ElseIf Me.TabControl1.SelectedTab.Text = ma.ml.niw Or Me.TabControl1.SelectedTab.Text = ma.ml.njb Or Me.TabControl1.SelectedTab.Text = ma.ml.njc Then
             ' A zero area only raises a warning, and the tab setup still continues.
             If Val(Text内訳Af1.Text) = 0 Then
@@ -307,8 +307,8 @@ KeepPillarHeights:
             Group床重量3.BackColor = Color.FromKnownColor(KnownColor.Control)
             Groupベタ基礎.BackColor = Color.FromKnownColor(KnownColor.Control)
             Group布基礎重量.BackColor = Color.FromKnownColor(KnownColor.Control)
-            toy()
-            tgj()
+            CalcYukaMensekiPerStorey()
+            RecalcSinseiMenseki()
             ' The ik* arrays cache the floor, balcony, attic and solar-panel areas for storeys 1
             ' to 3. The check runs only when both first-floor area fields are above zero. On any
             ' difference the message is shown once and the cache is refreshed.
@@ -357,9 +357,9 @@ KeepPillarHeights:
             Text布基礎２階長.Enabled = True
             Text布基礎無し長.Enabled = True
             Button布基礎壁長計算.Enabled = True
-            ' tnr runs on the first visit only. irq is set right after and is never reset in this
+            ' SnapshotJsZyuryo runs on the first visit only. irq is set right after and is never reset in this
             ' handler.
-            If irq = False Then tnr()
+            If irq = False Then SnapshotJsZyuryo()
 
             irq = True
             If ma.mh.Kaidate = 0 Then
@@ -459,11 +459,11 @@ KeepPillarHeights:
                 Check布基礎概算.Checked = False
             End If
             ma.mh.基礎形式Chk = True
-            iix = False
+            AutoCalcRunning = False
             ma.mh.PrintSentakuChk = True
             印刷ToolStripMenuItem.Enabled = True
             ToolStrip印刷.Enabled = True
-            tkx()
+            CheckJisinKaberyoKeisuCopied()
             ' The detailed weight tab acts only when 建物重量選択Chk is True, and the simple weight tab
             ' acts only when it is False. Both share Def階高, so heights stored by one tab become
             ' the baseline for the other.
@@ -569,7 +569,7 @@ KeepDetailHeights:
             If Val(Text内訳Af1.Text) = 0 Then
                 MessageBox.Show(ma.ml.pgq, ma.ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
             End If
-            tkx()
+            CheckJisinKaberyoKeisuCopied()
             Check簡未計算.Checked = False
             Check簡未計算.BackColor = Color.Gray
             ' A single-storey house hides the second-storey ground-bearing rows, and a two-storey
@@ -594,11 +594,11 @@ KeepDetailHeights:
                 Text簡地耐力床面2.Visible = True
             End If
             床面積確認簡易重量()
-            iix = False
+            AutoCalcRunning = False
             ma.mh.PrintSentakuChk = True
             印刷ToolStripMenuItem.Enabled = True
             ToolStrip印刷.Enabled = True
-            tkx()
+            CheckJisinKaberyoKeisuCopied()
             If ma.mh.建物重量選択Chk = False Then
                 If ma.mh.Def階高(0) = 0 And ma.mh.Def階高(1) = 0 And ma.mh.Def階高(2) = 0 Then
                     ma.mh.Def階高(0) = Val(Text階高平家.Text)

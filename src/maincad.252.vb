@@ -6,7 +6,7 @@ Partial Public Class maincad
     ''' table section for that standard. It first clears the current selections and every result
     ''' label, because those belonged to the previous standard.
     ''' </summary>
-    Private Sub aF(sender As Object, e As EventArgs) Handles Combo柱負担３径１階内規格2.SelectedIndexChanged
+    Private Sub Combo柱負担３径１階内規格2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles Combo柱負担３径１階内規格2.SelectedIndexChanged
 
 
         ' j1 to j3 start at 0 on every call, so an absent marker never carries an index over from
@@ -194,7 +194,7 @@ Partial Public Class maincad
     ''' When the species changes for set 2, this clears the grade selection and all results. The
     ''' grade list itself is kept, because it depends only on the standard.
     ''' </summary>
-    Private Sub ag(sender As Object, e As EventArgs) Handles Combo柱負担３径１階内樹種2.SelectedIndexChanged
+    Private Sub Combo柱負担３径１階内樹種2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles Combo柱負担３径１階内樹種2.SelectedIndexChanged
 
         Combo柱負担３径１階内等級2.Text = ""
 
@@ -320,7 +320,7 @@ aaa11:
     ''' This is the set 3 counterpart of aF. It uses the same table markers and the same blank-item
     ''' rule, so a change to either set should be made in both.
     ''' </summary>
-    Private Sub ah(sender As Object, e As EventArgs) Handles Combo柱負担３径１階内規格3.SelectedIndexChanged
+    Private Sub Combo柱負担３径１階内規格3_SelectedIndexChanged(sender As Object, e As EventArgs) Handles Combo柱負担３径１階内規格3.SelectedIndexChanged
 
         Dim i, j1, j2, j3 As Integer
 
@@ -531,7 +531,7 @@ aaa11:
     ''' This is the set 3 counterpart of the set 2 grade handler. It uses the same concatenated key,
     ''' the same first-match rule and the same four-field strip.
     ''' </summary>
-    Private Sub ai(sender As Object, e As EventArgs) Handles Combo柱負担３径１階内等級3.SelectedIndexChanged
+    Private Sub Combo柱負担３径１階内等級3_SelectedIndexChanged(sender As Object, e As EventArgs) Handles Combo柱負担３径１階内等級3.SelectedIndexChanged
 
         Dim i, k As Integer
         Dim Hsk As String = ""

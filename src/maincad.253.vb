@@ -193,11 +193,11 @@ Partial Public Class maincad
             End If
         End If
 
-        ' When iix is True, this only fills the load fields; 柱負担検討5 and toi run only when it is
+        ' When AutoCalcRunning is True, this only fills the load fields; 柱負担検討5 and ClearJisinResultsForRecalc run only when it is
         ' False, and in that order.
-        If iix = False Then
+        If AutoCalcRunning = False Then
             ma.mh.柱負担検討5()
-            toi()
+            ClearJisinResultsForRecalc()
         End If
     End Sub
 
@@ -229,9 +229,9 @@ Partial Public Class maincad
             Text簡易重量外壁荷重.Text = ma.ml.ndm
         End If
 
-        If iix = False Then
+        If AutoCalcRunning = False Then
             ma.mh.柱負担検討5()
-            toi()
+            ClearJisinResultsForRecalc()
         End If
     End Sub
 
@@ -275,9 +275,9 @@ Partial Public Class maincad
             Text簡易重量太陽Ｐ荷重.ReadOnly = False
         End If
 
-        If iix = False Then
+        If AutoCalcRunning = False Then
             ma.mh.柱負担検討5()
-            toi()
+            ClearJisinResultsForRecalc()
         End If
 
     End Sub
@@ -296,9 +296,9 @@ Partial Public Class maincad
             Text簡易重量天井断熱荷重.ReadOnly = False
         End If
 
-        If iix = False Then
+        If AutoCalcRunning = False Then
             ma.mh.柱負担検討5()
-            toi()
+            ClearJisinResultsForRecalc()
         End If
 
     End Sub
@@ -319,9 +319,9 @@ Partial Public Class maincad
             Text簡易重量壁断熱荷重.ReadOnly = False
         End If
 
-        If iix = False Then
+        If AutoCalcRunning = False Then
             ma.mh.柱負担検討5()
-            toi()
+            ClearJisinResultsForRecalc()
         End If
     End Sub
 

@@ -25,7 +25,7 @@ Partial Public Class maincad
         Me.Check小屋裏利用.Enabled = False : Me.Check小屋裏利用.Checked = False
 
 
-        Me.Panel制震太陽.Visible = True : Call ter()
+        Me.Panel制震太陽.Visible = True : Call CalcKaniMitukeMenseki()
         ' The upper-floor weight groups are hidden first. The two-storey branch shows the
         ' second-floor set again, and the third-floor set stays hidden in every case.
         Me.Groupバルコニー重量1.Visible = False : Me.Group屋根重量2.Visible = False
@@ -54,7 +54,7 @@ Partial Public Class maincad
         Me.Text布基礎２階長.Text = "" : Me.Text布基礎２階重.Text = ""
         Me.Text布基礎２階長.Enabled = False : Me.Text布基礎２階重.Enabled = False
         Me.Label柱負担床面積比.Text = ""
-        Call toh()
+        Call ResetJisinResultsAndChiikiKeisu()
 
 
         Me.Radio計算方法11.Enabled = True : Me.Radio計算方法12.Enabled = True
@@ -823,9 +823,9 @@ Partial Public Class maincad
 
         ''''''''''柱負担'''''''''''
         If Me.Radio計算方法21.Checked = True Then
-            ' tfs runs here for calculation method 21. For method 12 it runs only from the
+            ' UpdateJisinLabelsFromHayamiHyo runs here for calculation method 21. For method 12 it runs only from the
             ' quick-table block below.
-            Call tfs()
+            Call UpdateJisinLabelsFromHayamiHyo()
         End If
 
 
@@ -872,21 +872,21 @@ Partial Public Class maincad
                 mh.JisinBairitu(1, 3) = Fix(Val(mh.HayamiZeh(6)) + (Val(mh.HayamiZeh(9)) - Val(mh.HayamiZeh(6))) * (Val(Text積雪厚.Text) - 1) + 0.9)
                 ' Same again, between HayamiZeh(7) and HayamiZeh(10).
                 mh.JisinBairitu(1, 4) = Fix(Val(mh.HayamiZeh(7)) + (Val(mh.HayamiZeh(10)) - Val(mh.HayamiZeh(7))) * (Val(Text積雪厚.Text) - 1) + 0.9)
-                ' Called only after both rows are filled, so anything tfs reads from JisinBairitu
+                ' Called only after both rows are filled, so anything UpdateJisinLabelsFromHayamiHyo reads from JisinBairitu
                 ' is current.
-                Call tfs()
+                Call UpdateJisinLabelsFromHayamiHyo()
             End If
         End If
 
 
         ' Three storeys force seismic and wind grade 1, lock the radios, and run the grade-1
-        ' routines tgr and tgu. Setting Checked raises CheckedChanged on any grade radio whose
+        ' routines SetTaiSinTokyu1 and SetTaiHuTokyu1. Setting Checked raises CheckedChanged on any grade radio whose
         ' state changes.
         If Me.Radio３階建.Checked = True Then
             Me.Radio耐震等級１.Checked = True : Me.Radio耐風等級１.Checked = True
             Me.Radio耐震等級１.Enabled = False : Me.Radio耐震等級２.Enabled = False : Me.Radio耐震等級３.Enabled = False
             Me.Radio耐風等級１.Enabled = False : Me.Radio耐風等級２.Enabled = False
-            Call tgr() : Call tgu()
+            Call SetTaiSinTokyu1() : Call SetTaiHuTokyu1()
             ' No highlight for three storeys even though grade 1 is checked, since the radios are
             ' locked.
             Me.Radio耐震等級１.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
@@ -908,16 +908,16 @@ Partial Public Class maincad
             ' The recalculation follows the stored grades WTaiSinTokyu and WTaiHuTokyu, not the
             ' radio state. A value outside 1..3, or 1..2 for wind, calls nothing.
             If mh.WTaiSinTokyu = 1 Then
-                Call tgr()
+                Call SetTaiSinTokyu1()
             ElseIf mh.WTaiSinTokyu = 2 Then
-                Call tgs()
+                Call SetTaiSinTokyu2()
             ElseIf mh.WTaiSinTokyu = 3 Then
-                Call tgt()
+                Call SetTaiSinTokyu3()
             End If
             If mh.WTaiHuTokyu = 1 Then
-                Call tgu()
+                Call SetTaiHuTokyu1()
             ElseIf mh.WTaiHuTokyu = 2 Then
-                Call tgv()
+                Call SetTaiHuTokyu2()
             End If
         End If
     End Sub

@@ -26,10 +26,10 @@ Partial Public Class maincad
             Exit Sub
         End If
 
-        ' CheckＤＦ床面積 is cleared before toy and tgj run, so they see it unchecked.
+        ' CheckＤＦ床面積 is cleared before CalcYukaMensekiPerStorey and RecalcSinseiMenseki run, so they see it unchecked.
         CheckＤＦ床面積.Checked = False
-        toy()
-        tgj()
+        CalcYukaMensekiPerStorey()
+        RecalcSinseiMenseki()
 
         ' Warnings depend on the calculation method and the weight choice. Method 12 with choice 3
         ' shows nothing, and only choice 2 hides the quick-table element labels.

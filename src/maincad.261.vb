@@ -44,8 +44,8 @@ Partial Public Class maincad
             Else
                 Check屋根面積割増補正.Enabled = True
             End If
-            ' While iix is True this message and the 柱負担検討4 call at the end are skipped.
-            If iix = False And ma.mh.計算ツールChk = True Then
+            ' While AutoCalcRunning is True this message and the 柱負担検討4 call at the end are skipped.
+            If AutoCalcRunning = False And ma.mh.計算ツールChk = True Then
                 sKbseg = ma.ml.naq
                 MessageBox.Show(sKbseg, ma.ml.ғ, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
             End If
@@ -89,7 +89,7 @@ Partial Public Class maincad
             End If
 
         End If
-        If iix = False Then ma.mh.柱負担検討4()
+        If AutoCalcRunning = False Then ma.mh.柱負担検討4()
 
     End Sub
 
@@ -151,7 +151,7 @@ Partial Public Class maincad
             Else
                 Check簡易屋根面積割増補正.Enabled = True
             End If
-            If iix = False And ma.mh.簡易計算ツールChk = True Then
+            If AutoCalcRunning = False And ma.mh.簡易計算ツールChk = True Then
                 sKbseg = ma.ml.naq
                 MessageBox.Show(sKbseg, ma.ml.ғ, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
             End If
@@ -198,10 +198,10 @@ Partial Public Class maincad
         Label簡１積雪元荷重.Text = ""
         Text簡２バ積雪荷重1.Text = ""
         Text簡２バ積雪荷重2.Text = ""
-        ' Skipped while iix is True, as with 柱負担検討4 above.
-        If iix = False Then
+        ' Skipped while AutoCalcRunning is True, as with 柱負担検討4 above.
+        If AutoCalcRunning = False Then
             ma.mh.柱負担検討5()
-            toi()
+            ClearJisinResultsForRecalc()
         End If
 
     End Sub
@@ -237,9 +237,9 @@ Partial Public Class maincad
     Text外壁採用重量2.TextChanged, Text内壁採用重量2.TextChanged, Text床採用重量2.TextChanged, _
     Text外壁採用重量1.TextChanged, Text内壁採用重量1.TextChanged, Text床採用重量1.TextChanged, _
     Text屋根採用重量1.TextChanged, Text屋根採用重量2.TextChanged, Textバル採用重量1.TextChanged
-        ' Ignored while iix is True; otherwise any change to an adopted weight resets the
+        ' Ignored while AutoCalcRunning is True; otherwise any change to an adopted weight resets the
         ' soil-bearing totals and tints the group.
-        If iix = True Then Exit Sub
+        If AutoCalcRunning = True Then Exit Sub
         Text地耐力重量1.Text = ma.ml.kfa
         Text地耐力重量2.Text = ma.ml.kfa
         Text地耐力重量4.Text = ma.ml.kfa

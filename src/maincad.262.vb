@@ -5,7 +5,7 @@ Imports System.Drawing.Drawing2D
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
-    Private Sub tkz()
+    Private Sub CheckKaidakaTeigenNeeded()
         Dim i As Integer, kn As Integer
         Dim n As Integer, AAAA As Single, kH As Single
         Dim B As Single
@@ -149,7 +149,7 @@ NextNextI:
 
     End Sub
 
-    Private Sub AZ(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+    Private Sub 階高低減内容クリアToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
     Handles 階高低減内容クリアToolStripMenuItem.Click
 
         Dim i As Integer, j As Integer

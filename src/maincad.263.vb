@@ -58,7 +58,7 @@ Partial Public Class maincad
         Next
 
         ' This whole block exits when no storey is above 3200 mm. If some wall's own height is
-        ' above 3.2 m, the user is offered tow instead. Otherwise a warning is
+        ' above 3.2 m, the user is offered ReduceKabeBairituByLabelHeight instead. Otherwise a warning is
         ' shown. So the main loop only runs when at least one storey box exceeds 3200.
         If mh.Kaidate = 0 And Val(Text階高平家.Text) <= 3200 Then
             If hikikae = 1 Then
@@ -68,7 +68,7 @@ Partial Public Class maincad
                       MessageBoxDefaultButton.Button1) = _
                       Windows.Forms.DialogResult.Yes Then
                     '低減
-                    tow()
+                    ReduceKabeBairituByLabelHeight()
                     Exit Sub
                 Else
                     Exit Sub
@@ -88,7 +88,7 @@ Partial Public Class maincad
                       MessageBoxDefaultButton.Button1) = _
                       Windows.Forms.DialogResult.Yes Then
                     '低減
-                    tow()
+                    ReduceKabeBairituByLabelHeight()
                     Exit Sub
                 Else
                     Exit Sub
@@ -1101,9 +1101,9 @@ j2:
 j9:
         Next
 
-        ' tor runs only when at least one row was recorded.
+        ' ReorderKabeTeigenTables runs only when at least one row was recorded.
         If mh.KabeTeigen1Count > 0 Or mh.KabeTeigen2Count > 0 Then
-            tor()
+            ReorderKabeTeigenTables()
         End If
 
 j7:

@@ -5,7 +5,7 @@ Partial Public Class maincad
     ''' Reorders both wall tables with the same key rules. A table with a count of 0 is left
     ''' untouched.
     ''' </summary>
-    Private Sub tor()
+    Private Sub ReorderKabeTeigenTables()
         Dim cnt As Integer = 0
         Dim cntj As Integer = 0
 

@@ -10,7 +10,7 @@ Partial Public Class maincad
     ''' the counts and offers the results form. A label that hits any skip leaves the loop through
     ''' Jump1 with no row added.
     ''' </summary>
-    Private Sub tow()
+    Private Sub ReduceKabeBairituByLabelHeight()
 
         Dim Kakunin As Integer = 0
         Dim yosou As String
@@ -956,10 +956,10 @@ line2:
 Jump1:
         Next Ichi
 
-        ' tor runs only when at least one row was added to either table.
+        ' ReorderKabeTeigenTables runs only when at least one row was added to either table.
         If mh.KabeTeigen1Count > 0 Or mh.KabeTeigen2Count > 0 Then
 
-            tor()
+            ReorderKabeTeigenTables()
 
         End If
 

@@ -61,7 +61,7 @@ Partial Public Class maincad
     ''' blanked and Hoho12Kaberyo is reset to zero.
     ''' </summary>
     Private Sub Text柱負担Z_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text柱負担Z.TextChanged
-        If iix = True Then Exit Sub
+        If AutoCalcRunning = True Then Exit Sub
         Text柱負担１階壁量.Text = ""
         Text柱負担２階壁量.Text = ""
         Label柱負担１階壁量2.Text = ""
@@ -79,7 +79,7 @@ Partial Public Class maincad
     ''' all are blanked and Hoho1Kaberyo is reset to zero.
     ''' </summary>
     Private Sub Text建物地震地域係数_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text建物地震地域係数.TextChanged
-        If iix = True Then Exit Sub
+        If AutoCalcRunning = True Then Exit Sub
         LabelＱR層.Text = ""
         LabelＰeR層.Text = ""
         Label必要壁量R層.Text = ""
@@ -104,7 +104,7 @@ Partial Public Class maincad
     ''' Only KeisanHoho 11 and 12 are checked; any other value passes silently. The first failing
     ''' check shows its message and ends the routine, so at most one message appears.
     ''' </summary>
-    Private Sub tkx()
+    Private Sub CheckJisinKaberyoKeisuCopied()
 
         Dim expectedR, expected2 As String
         expectedR = ""
@@ -481,7 +481,7 @@ Partial Public Class maincad
     End Sub
 
     Private Sub Text積雪状態屋根勾配寸_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text積雪状態屋根勾配寸.TextChanged
-        If iix = True Then
+        If AutoCalcRunning = True Then
             Exit Sub
         End If
         ' Editing the pitch clears the angle, so a stale angle cannot be used. Returning from the

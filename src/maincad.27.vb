@@ -251,26 +251,26 @@ Partial Public Class maincad
                 If ma.mh.建物重量選択Chk Then
 
                 End If
-                ' Tab visibility goes through iiy by index, not through the TabPage
+                ' Tab visibility goes through MainTabPageSwitcher by index, not through the TabPage
                 ' controls.
-                iiy.ChangeTabPageVisible(7, False)
+                MainTabPageSwitcher.ChangeTabPageVisible(7, False)
                 Group多雪区域.Enabled = True
             ElseIf ma.mh.KeisanHoho = 12 Then
                 If ma.mh.建物重量選択3Chk = 1 Then
-                    iiy.ChangeTabPageVisible(7, True)
+                    MainTabPageSwitcher.ChangeTabPageVisible(7, True)
                 ElseIf ma.mh.建物重量選択3Chk = 2 Then
                     Radio計算方法12.Checked = True
                     Radio建物重量3.Checked = True
                 ElseIf ma.mh.建物重量選択3Chk = 3 Then
-                    iiy.ChangeTabPageVisible(7, False)
+                    MainTabPageSwitcher.ChangeTabPageVisible(7, False)
                 End If
                 RadioButton負担.Enabled = False
                 RadioButton床剛性.Enabled = False
                 RadioButton耐力壁線.Enabled = False
                 ToolStripＲ階.Enabled = False
-                iiy.ChangeTabPageVisible(4, False)
-                iiy.ChangeTabPageVisible(5, False)
-                iiy.ChangeTabPageVisible(6, False)
+                MainTabPageSwitcher.ChangeTabPageVisible(4, False)
+                MainTabPageSwitcher.ChangeTabPageVisible(5, False)
+                MainTabPageSwitcher.ChangeTabPageVisible(6, False)
                 GroupBox117.Visible = False
 
                 Group柱負担1.Visible = True
@@ -314,7 +314,7 @@ Partial Public Class maincad
                 End If
                 Group柱負担4.Visible = True
                 Radio建物重量4.Enabled = True
-                iiy.ChangeTabPageVisible(7, True)
+                MainTabPageSwitcher.ChangeTabPageVisible(7, True)
             ElseIf ma.mh.KeisanHoho = 12 Then
                 If ma.mh.建物重量選択3Chk = 1 Then
                     Group多雪区域.Enabled = False
@@ -325,11 +325,11 @@ Partial Public Class maincad
                     Button積雪状態呼出.ForeColor = Color.LightGray
                     Button積雪状態呼出.BackColor = Color.FromKnownColor(KnownColor.Control)
                     Radio積雪無.Checked = True
-                    iiy.ChangeTabPageVisible(7, True)
+                    MainTabPageSwitcher.ChangeTabPageVisible(7, True)
                 ElseIf ma.mh.建物重量選択3Chk = 2 Then
-                    iiy.ChangeTabPageVisible(7, False)
+                    MainTabPageSwitcher.ChangeTabPageVisible(7, False)
                 ElseIf ma.mh.建物重量選択3Chk = 3 Then
-                    iiy.ChangeTabPageVisible(7, False)
+                    MainTabPageSwitcher.ChangeTabPageVisible(7, False)
                 End If
                 If Check方法2性能.Checked Then
                     Group多雪区域.Enabled = True
@@ -385,7 +385,7 @@ Partial Public Class maincad
         ' again only when KeisanHoho is 11.
         If Radio耐震等級１.Checked = True Then
             Check性能準耐力壁割合.Checked = False
-            tgr()
+            SetTaiSinTokyu1()
             If Radio耐風等級１.Checked = True Then
                 Label17.Enabled = False
                 Group多雪区域.Enabled = False
@@ -408,7 +408,7 @@ Partial Public Class maincad
             End If
 
         ElseIf Radio耐震等級２.Checked = True Then
-            tgs()
+            SetTaiSinTokyu2()
             Label17.Enabled = True
             If isLoading = False Then
                 If ma.mh.Beta水平荷重(69) = ma.ml.mxc Then
@@ -428,7 +428,7 @@ Partial Public Class maincad
             End If
 
         ElseIf Radio耐震等級３.Checked = True Then
-            tgt()
+            SetTaiSinTokyu3()
             Label17.Enabled = True
             If isLoading = False Then
                 If ma.mh.Beta水平荷重(69) = ma.ml.mxc Then
@@ -468,7 +468,7 @@ Partial Public Class maincad
             End If
         End If
         If Radio耐風等級１.Checked = True Then
-            tgu()
+            SetTaiHuTokyu1()
             If Radio耐震等級１.Checked = True Then
                 Label17.Enabled = False
                 Group多雪区域.Enabled = False
@@ -503,7 +503,7 @@ Partial Public Class maincad
                     windClickCount = 0
                 End If
             End If
-            tgv()
+            SetTaiHuTokyu2()
             Label17.Enabled = True
             If isLoading = False Then
                 If ma.mh.Beta水平荷重(66) = ma.ml.mxc Then

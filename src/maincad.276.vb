@@ -208,9 +208,9 @@ Partial Public Class maincad
 
     Private Sub Check方法2性能_CheckedChanged(sender As Object, e As EventArgs) _
     Handles Check方法2性能.CheckedChanged
-        ' While iix is True the handler returns at once, so the box can be changed from code
+        ' While AutoCalcRunning is True the handler returns at once, so the box can be changed from code
         ' without showing the warning.
-        If iix Then Exit Sub
+        If AutoCalcRunning Then Exit Sub
         If Check方法2性能.Checked = True Then
             MessageBox.Show(ma.ml.myd(), ma.ml.ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
             ' Clearing the box raises CheckedChanged again. That nested call sees Checked False

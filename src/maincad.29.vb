@@ -6,7 +6,7 @@ Imports ma
 
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
-    Private ikm As Boolean
+    Private FillingPrinterLists As Boolean
 
     ''' <summary>
     ''' Runs the pre-print checks in order, and any failed check shows a message and returns. With
@@ -88,7 +88,7 @@ Partial Public Class maincad
             End If
         End If
 
-        tcx()
+        RecalcJunKabeBairitu()
 
 
         If mh.PrintSentakuChk = True Then
@@ -96,7 +96,7 @@ Partial Public Class maincad
             ' the print panel and re-enables the menus.
             On Error GoTo PrintNAGE
             If irq = True Then
-                jsKaze2()
+                WarnSaiyoJuryoChanged()
             End If
 
             Radio表示印刷.Checked = True
@@ -129,9 +129,9 @@ Partial Public Class maincad
                 Next
             End If
 
-            ' ikm is True only while the printer lists are filled and the saved printer and tray
+            ' FillingPrinterLists is True only while the printer lists are filled and the saved printer and tray
             ' are applied.
-            ikm = True
+            FillingPrinterLists = True
 
             mh.Pinsatu = mh.KankyoSettei(60)
             mh.Pinsatu2 = mh.KankyoSettei(401)
@@ -153,7 +153,7 @@ Partial Public Class maincad
             ' The saved tray is applied even when it is empty.
             Me.給紙選択Combo.Text = mh.Pinsatu2
 
-            ikm = False
+            FillingPrinterLists = False
             ' The combo keeps the printer names after the list is cleared.
             Me.プリンター列挙List.Items.Clear()
 
@@ -379,12 +379,12 @@ PrintNAGE:
                     End If
                 End If
 
-                ' tkz() runs unless every storey height is 3200 or less. Kaidate values other than
+                ' CheckKaidakaTeigenNeeded() runs unless every storey height is 3200 or less. Kaidate values other than
                 ' 0 and 1 always run it.
                 If mh.Kaidate = 0 And Val(Me.Text階高平家.Text) <= 3200 Then
                 ElseIf mh.Kaidate = 1 And Val(Me.Text階高１階.Text) <= 3200 And Val(Me.Text階高２階.Text) <= 3200 Then
                 Else
-                    tkz()
+                    CheckKaidakaTeigenNeeded()
                 End If
             End If
         End If
@@ -446,16 +446,16 @@ TaiyoGoto:
 
 TaiyoSkip:
         If mh.Hoho1JurypChk = True Then
-            jsKaze3()
+            CheckSyokeiJuryoBeforeCalc()
             Button必要壁量計算_Click(Button必要壁量計算, EventArgs.Empty)
         End If
 
 
-        tnt()
+        CheckAfAndRoofInputs()
 
         tet()       '面積等チェック
 
-        tky()
+        CheckShortKabeAndRenkabe()
 
         tic()   '集計表格納
         'DF面積CHK
@@ -638,9 +638,9 @@ Shindogoto:
         End If
 
         '900mm未満壁チェック
-        tmn()
-        tmo()
-        tmp()
+        CheckSujikai900MimanX()
+        CheckSujikai900MimanY()
+        CheckSujikai900MimanN()
 
         If mh.Sujikai900MimanChkX1 = True Then
             MessageBox.Show(ml.pco, ml.pcp, MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -722,7 +722,7 @@ Shindogoto:
         End If
 
         '印刷に必要な計算を行う
-        tlm()
+        CheckDrawingExtents()
 
         ' These menus are disabled for the calculation and are not re-enabled in this method.
         Me.ファイルToolStripMenuItem.Enabled = False
@@ -841,11 +841,11 @@ Shindogoto:
         ' A step is skipped when its CHK flag is True, and the progress bar then keeps its
         ' previous value.
         If mh.YukaMensekiSanteiCHK = False Then
-            toy()
+            CalcYukaMensekiPerStorey()
 
         End If
 
-        tgj()
+        RecalcSinseiMenseki()
         ProgressBar進捗.Value = 20
 
         ' These fields were compared with HozonCHK earlier. Here a True value sets AP終了Chk and
@@ -857,7 +857,7 @@ Shindogoto:
 
 
         If mh.KabeRyoSanteiCHK = False Then
-            tpb()
+            CalcTairyokuKabeRyo()
             ProgressBar進捗.Value = 30
         End If
 
@@ -869,7 +869,7 @@ Shindogoto:
 
 
         If mh.JUNKabeRyoSanteiCHK = False Then
-            tpa()
+            CalcJuntaiKabeRyo()
             ProgressBar進捗.Value = 50
         End If
 
@@ -880,7 +880,7 @@ Shindogoto:
         End If
 
 
-        tch()
+        CalcJusikuKoyaMenseki()
         ProgressBar進捗.Value = 60
 
         If mh.stuvxxy Then
@@ -888,8 +888,8 @@ Shindogoto:
             System.Windows.Forms.Application.[Exit]() '完全中止
         End If
 
-        tci()
-        tcj()
+        CalcJusikuBalMenseki()
+        AddJusikuBalKaku3Menseki()
 
         ProgressBar進捗.Value = 70
 
@@ -898,7 +898,7 @@ Shindogoto:
             System.Windows.Forms.Application.[Exit]() '完全中止
         End If
 
-        tcn()
+        RebuildJusokuMenseki()
         ProgressBar進捗.Value = 80
 
 
@@ -907,8 +907,8 @@ Shindogoto:
             System.Windows.Forms.Application.[Exit]() '完全中止
         End If
 
-        tdr()
-        tdq()
+        CalcTyokaKabeRitu()
+        CalcTyokaHasiraRitu()
 
         ProgressBar進捗.Value = 90
 
@@ -918,11 +918,11 @@ Shindogoto:
             System.Windows.Forms.Application.[Exit]() '完全中止
         End If
 
-        tds()
+        CalcSumiKadoData()
 
         '床面詳細の作成
         If mh.Kaidate = 1 Then
-            tmq()
+            BuildSeinoYukaRows()
         End If
 
         System.Windows.Forms.Cursor.Current = Cursors.Default

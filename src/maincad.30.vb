@@ -14,7 +14,7 @@ Partial Public Class maincad
     ''' Snaps Now_X and Now_Y in place to the nearest point of the division picked by
     ''' ma.mh.GridBunkatu. Any other value leaves both unchanged and makes no beep.
     ''' </summary>
-    Private Sub tfu()
+    Private Sub SnapToGridDivision()
 
         If ma.mh.GridBunkatu = 2 Then
             'GRIDの1/2単位のグリッド設定

@@ -10,7 +10,7 @@ Partial Public Class maincad
 
 #Region "金物チェックで使う関数"
 
-    Private Sub tfv()
+    Private Sub 出隅柱１階２階確認()
 
         Dim i As Integer
         Dim j As Integer

@@ -7,7 +7,7 @@ Partial Public Class maincad
     ''' the method; only a zero grid returns early, and it does so before any setting is copied into
     ''' mh.
     ''' </summary>
-    Private Sub tfw()
+    Private Sub ApplySettingsTabs()
         Dim syoB As Single
         Dim syoA As Single
         Dim Nloop As Integer
@@ -139,12 +139,12 @@ pipi4:
             If mh.KeisanHoho = 11 Then
                 '２２／１２／５追加
                 If Val(Label小計重量R層.Text) > 0 Then
-                    tla()
+                    CheckSyokeiJuryoLabels()
                 End If
                 If Val(Label詳細柱負担Ｒ階屋根重量.Text) > 0 Then
-                    tog()
+                    CheckSyosaiHasiraHutanJuryo()
                 End If
-                tof()
+                CheckHasiraHutanMensekiLabels()
 
                 ' Both heights zero means nothing was entered, so the slenderness warning is
                 ' skipped.
@@ -242,7 +242,7 @@ pipi6:
             End If
         End If
 pipi8:
-        tfs()
+        UpdateJisinLabelsFromHayamiHyo()
 
         ' Val gives 0 for empty or non-numeric text too. The old grid is put back into the box and
         ' the method returns before any setting below is saved or redrawn.

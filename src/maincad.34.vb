@@ -10,8 +10,8 @@ Imports System.Runtime.InteropServices
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
-    Dim tneir As Boolean
-    Dim tneid As Object
+    Dim FillingWallSpecFields As Boolean
+    Dim TokusyuKabeIndex As Object
     Dim FileNo4 As Integer
 
 
@@ -279,7 +279,7 @@ Partial Public Class maincad
             SinGenten = 3
             Me.Radio原点右下.BackColor = Color.FromArgb(192, 255, 255)
         End If
-        teb()
+        RenumberSinLines()
         GamenSaihyoji()
         Cursor.Current = Cursors.Default
 
@@ -294,7 +294,7 @@ Partial Public Class maincad
         Dim Temp() As Object
         ' The property named by ml.kff() runs 1..20 on the buttons. Subtracting 1 gives the
         ' zero-based KabeYoso row, e.g. button value 3 gives row 2.
-        tneid = CallByName(sender, ml.kff(), CallType.Get) - 1
+        TokusyuKabeIndex = CallByName(sender, ml.kff(), CallType.Get) - 1
         ' A value outside 1..20 leaves the label text as it was.
         If CallByName(sender, ml.kff(), CallType.Get) = 1 Then
             Label特殊壁仕様.Text = ml.pap()
@@ -372,7 +372,7 @@ Partial Public Class maincad
         LabelＮ値倍率計.Text = ""
         Text壁仕メモ.Text = ""
         CheckＮ値用倍率.Checked = False
-        ' The path does not depend on tneid, so every slot gets the same memo text. The memo stays
+        ' The path does not depend on TokusyuKabeIndex, so every slot gets the same memo text. The memo stays
         ' blank when the file is missing.
         If Dir(KihonFolder & ml.pan()) <> "" Then
             ' The array has slots 0 and 1, which FileGet fills. Element 1 is the memo.
@@ -397,27 +397,27 @@ Partial Public Class maincad
         TabControl1.Enabled = False
 
 
-        ' tneir is True only while the fields are being filled from KabeYoso. It is cleared before
+        ' FillingWallSpecFields is True only while the fields are being filled from KabeYoso. It is cleared before
         ' the panel is shown.
-        tneir = True
-        Text壁仕要素１.Text = CType(KabeYoso(tneid, 0), String)
-        Text壁仕要素２.Text = CType(KabeYoso(tneid, 1), String)
-        Text壁仕要素３.Text = CType(KabeYoso(tneid, 2), String)
+        FillingWallSpecFields = True
+        Text壁仕要素１.Text = CType(KabeYoso(TokusyuKabeIndex, 0), String)
+        Text壁仕要素２.Text = CType(KabeYoso(TokusyuKabeIndex, 1), String)
+        Text壁仕要素３.Text = CType(KabeYoso(TokusyuKabeIndex, 2), String)
         ' Factors are written only when greater than zero, so a zero factor shows as an empty
         ' field, not 0.
-        If KabeYoso(tneid, 3) > 0 Then
-            Text壁仕倍率１.Text = Format(KabeYoso(tneid, 3), ml.kfa())
+        If KabeYoso(TokusyuKabeIndex, 3) > 0 Then
+            Text壁仕倍率１.Text = Format(KabeYoso(TokusyuKabeIndex, 3), ml.kfa())
         End If
-        If KabeYoso(tneid, 4) > 0 Then
-            Text壁仕倍率２.Text = Format(KabeYoso(tneid, 4), ml.kfa())
+        If KabeYoso(TokusyuKabeIndex, 4) > 0 Then
+            Text壁仕倍率２.Text = Format(KabeYoso(TokusyuKabeIndex, 4), ml.kfa())
         End If
-        If KabeYoso(tneid, 5) > 0 Then
-            Text壁仕倍率３.Text = Format(KabeYoso(tneid, 5), ml.kfa())
+        If KabeYoso(TokusyuKabeIndex, 5) > 0 Then
+            Text壁仕倍率３.Text = Format(KabeYoso(TokusyuKabeIndex, 5), ml.kfa())
         End If
 
         Check高壁倍率.Enabled = True
         ' Column 14 equal to 1 is the only value that checks Check高壁倍率.
-        If KabeYoso(tneid, 14) = 1 Then
+        If KabeYoso(TokusyuKabeIndex, 14) = 1 Then
             Check高壁倍率.Checked = True
         Else
             Check高壁倍率.Checked = False
@@ -436,25 +436,25 @@ Partial Public Class maincad
             TextＮ値倍率２.Text = ""
             TextＮ値倍率３.Text = ""
             LabelＮ値倍率計.Text = ""
-            KabeYoso(tneid, 9) = 0
+            KabeYoso(TokusyuKabeIndex, 9) = 0
         Else
             ' Column 9 equal to 1 turns on the N-value factors in columns 10 to 12. As with 3 to
             ' 5, only values above zero are shown.
-            If KabeYoso(tneid, 9) = 1 Then
+            If KabeYoso(TokusyuKabeIndex, 9) = 1 Then
                 CheckＮ値用倍率.Checked = True
                 TextＮ値倍率１.Enabled = True
                 TextＮ値倍率２.Enabled = True
                 TextＮ値倍率３.Enabled = True
                 LabelＮ値倍率計.Enabled = True
                 Label336.Enabled = True
-                If KabeYoso(tneid, 10) > 0 Then
-                    TextＮ値倍率１.Text = Format(KabeYoso(tneid, 10), ml.kfa())
+                If KabeYoso(TokusyuKabeIndex, 10) > 0 Then
+                    TextＮ値倍率１.Text = Format(KabeYoso(TokusyuKabeIndex, 10), ml.kfa())
                 End If
-                If KabeYoso(tneid, 11) > 0 Then
-                    TextＮ値倍率２.Text = Format(KabeYoso(tneid, 11), ml.kfa())
+                If KabeYoso(TokusyuKabeIndex, 11) > 0 Then
+                    TextＮ値倍率２.Text = Format(KabeYoso(TokusyuKabeIndex, 11), ml.kfa())
                 End If
-                If KabeYoso(tneid, 12) > 0 Then
-                    TextＮ値倍率３.Text = Format(KabeYoso(tneid, 12), ml.kfa())
+                If KabeYoso(TokusyuKabeIndex, 12) > 0 Then
+                    TextＮ値倍率３.Text = Format(KabeYoso(TokusyuKabeIndex, 12), ml.kfa())
                 End If
             Else
                 CheckＮ値用倍率.Checked = False
@@ -472,7 +472,7 @@ Partial Public Class maincad
 
         ' Val() is used because column 7 may hold either text or a number. Any value above 0 turns
         ' on bracing mode.
-        If Val(KabeYoso(tneid, 7)) > 0 Then
+        If Val(KabeYoso(TokusyuKabeIndex, 7)) > 0 Then
             Check筋かい切替.Checked = True
             Check筋かい切替.BackColor = Color.FromArgb(192, 255, 255)
             GroupBox55.Enabled = True
@@ -489,22 +489,22 @@ Partial Public Class maincad
             ' Codes 1 and 2, 4 and 5, and 7 and 8 share a radio button each. Codes 3 and 7/8 both
             ' show ml.lwj(). A code above 9 enables the group but checks no radio, and the label
             ' stays blank.
-            If Val(KabeYoso(tneid, 7)) = 1 Or Val(KabeYoso(tneid, 7)) = 2 Then
+            If Val(KabeYoso(TokusyuKabeIndex, 7)) = 1 Or Val(KabeYoso(TokusyuKabeIndex, 7)) = 2 Then
                 Radio壁仕筋30.Checked = True
                 Label壁仕倍率４.Text = ml.mwe()
-            ElseIf Val(KabeYoso(tneid, 7)) = 3 Then
+            ElseIf Val(KabeYoso(TokusyuKabeIndex, 7)) = 3 Then
                 Radio壁仕筋302.Checked = True
                 Label壁仕倍率４.Text = ml.lwj()
-            ElseIf Val(KabeYoso(tneid, 7)) = 4 Or Val(KabeYoso(tneid, 7)) = 5 Then
+            ElseIf Val(KabeYoso(TokusyuKabeIndex, 7)) = 4 Or Val(KabeYoso(TokusyuKabeIndex, 7)) = 5 Then
                 Radio壁仕筋45.Checked = True
                 Label壁仕倍率４.Text = ml.lwd()
-            ElseIf Val(KabeYoso(tneid, 7)) = 6 Then
+            ElseIf Val(KabeYoso(TokusyuKabeIndex, 7)) = 6 Then
                 Radio壁仕筋452.Checked = True
                 Label壁仕倍率４.Text = ml.lwt()
-            ElseIf Val(KabeYoso(tneid, 7)) = 7 Or Val(KabeYoso(tneid, 7)) = 8 Then
+            ElseIf Val(KabeYoso(TokusyuKabeIndex, 7)) = 7 Or Val(KabeYoso(TokusyuKabeIndex, 7)) = 8 Then
                 Radio壁仕筋90.Checked = True
                 Label壁仕倍率４.Text = ml.lwj()
-            ElseIf Val(KabeYoso(tneid, 7)) = 9 Then
+            ElseIf Val(KabeYoso(TokusyuKabeIndex, 7)) = 9 Then
                 Radio壁仕筋902.Checked = True
                 Label壁仕倍率４.Text = ml.muz()
             End If
@@ -521,7 +521,7 @@ Partial Public Class maincad
             Text壁仕要素３.Enabled = True
             Text壁仕倍率３.Enabled = True
         End If
-        tneir = False
+        FillingWallSpecFields = False
         ' Shown only after every field is filled, so the user never sees a partly loaded slot.
         Panel壁仕様設定.Visible = True
     End Sub

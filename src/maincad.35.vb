@@ -5,7 +5,7 @@ Partial Public Class maincad
 
     Dim 複写列数 As Object
     Dim 複写行 As Object
-    Dim tchnn As Integer
+    Dim KabeMemoFileNo As Integer
 
     ''' <summary>
     ''' Shared by the twenty copy buttons and by key presses in Textベタ基礎内立高. sender.Tag is read
@@ -310,18 +310,18 @@ Partial Public Class maincad
             ' Bounds 0 to 1 give two elements, and only element 1 is filled. Whatever reads the
             ' file must use the same two-element Object array so that the binary layout matches.
             Dim tnomemo(1) As Object
-            tchnn = FreeFile()
+            KabeMemoFileNo = FreeFile()
             ' The old file is deleted first because Binary mode does not truncate. A shorter memo
             ' written over a longer one would otherwise leave old bytes at the end.
             If Dir(KihonFolder & ml.壁仕メモ保存名) <> "" Then
                 System.IO.File.Delete(KihonFolder & ml.壁仕メモ保存名)
             End If
             tnomemo(1) = Text壁仕メモ.Text
-            FileOpen(tchnn, KihonFolder & ml.壁仕メモ保存名, OpenMode.Binary, OpenAccess.Write)
-            FilePut(tchnn, tnomemo)
+            FileOpen(KabeMemoFileNo, KihonFolder & ml.壁仕メモ保存名, OpenMode.Binary, OpenAccess.Write)
+            FilePut(KabeMemoFileNo, tnomemo)
             ' There is no error handling, so if FileOpen or FilePut throws, the file number is not
             ' closed and the success message is not shown.
-            FileClose(tchnn)
+            FileClose(KabeMemoFileNo)
             MessageBox.Show(ml.壁仕メモ保存確認二, ml.格納, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
 

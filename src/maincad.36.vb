@@ -350,7 +350,7 @@ Partial Public Class maincad
     ''' labels carry the multipliers.
     ''' </summary>
     Private Sub UpdateDisplay()
-        teo()
+        DrawTokusyuKabeTable()
         GamenSaihyoji()
     End Sub
 End Class

@@ -2,7 +2,7 @@ Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
     Private Sub 環境設定削除ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 環境設定削除ToolStripMenuItem.Click
-        tga()
+        SetDefaultKankyoSettei()
     End Sub
 
     ''' <summary>
@@ -10,7 +10,7 @@ Partial Public Class maincad
     ''' named below are written, so every other slot (6, 7, 12 to 18, 142 to 202 and so on) keeps
     ''' whatever it held before the call. Calling it twice in a row leaves the same table.
     ''' </summary>
-    Private Sub tga()
+    Private Sub SetDefaultKankyoSettei()
 
         ' The table must accept index 499, the highest one written here, or an assignment further
         ' down throws. Each slot gets the result of its own ml call, made at the moment of

@@ -1,7 +1,7 @@
 Partial Public Class maincad
     Inherits Form
 
-    Private Sub tgb()
+    Private Sub ApplyKankyoSettei()
         ' Any runtime error from here on jumps to err, shows one warning and skips every later
         ' assignment, so settings after the failing line keep their earlier values. Val yields 0
         ' for an empty or non-numeric entry, which is why many defaults below test for 0 or a

@@ -151,7 +151,7 @@ Partial Public Class maincad
 
         HozonCHK = True 'リスト保存チェック用（ヒストリーデータ残し）
 
-        Call tll()
+        Call CompactDrawingTables()
 
         Call GamenSaihyoji()
 

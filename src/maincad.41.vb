@@ -67,7 +67,7 @@ KaisuOK2:
                     Next
                 End If
             Next kCount
-            tll()
+            CompactDrawingTables()
 KaisuOK3:
             k = 0
             KaisuFull = ma.mh.LineCount
@@ -155,7 +155,7 @@ KaisuOK3:
                 End If
             Next kCount
             ma.mh.LineCount = KaisuFull
-            tll()
+            CompactDrawingTables()
         End If
 klast:
         If MessageBox.Show(ma.ml.µЃ(), ma.ml.kfm(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
@@ -187,7 +187,7 @@ KaisuOK5:
                     Next
                 End If
             Next kCount
-            tll()
+            CompactDrawingTables()
 KaisuOK6:
             ' k keeps the row count from before appending. In this step the column 9 values are
             ' copied unchanged.
@@ -203,7 +203,7 @@ KaisuOK6:
                 End If
             Next kCount
             ma.mh.LineCount = KaisuFull
-            tll()
+            CompactDrawingTables()
         End If
 UchnokoL:
         If MessageBox.Show(ma.ml.µІ(), ma.ml.kfm(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
@@ -231,7 +231,7 @@ KaisuOK8:
                     Next
                 End If
             Next kCount
-            tll()
+            CompactDrawingTables()
 KaisuOK9:
             k = ma.mh.LineCount
             KaisuFull = ma.mh.LineCount
@@ -245,7 +245,7 @@ KaisuOK9:
                 End If
             Next kCount
             ma.mh.LineCount = KaisuFull
-            tll()
+            CompactDrawingTables()
 ' klast2 sits inside the column prompt's If block. Answering No at the column prompt therefore
 ' also skips the brace step.
 klast2:
@@ -273,7 +273,7 @@ KaisuOK11:
                         Next
                     End If
                 Next kCount
-                tll()
+                CompactDrawingTables()
 KaisuOK12:
                 k = ma.mh.LineCount
                 KaisuFull = ma.mh.LineCount
@@ -287,7 +287,7 @@ KaisuOK12:
                     End If
                 Next kCount
                 ma.mh.LineCount = KaisuFull
-                tll()
+                CompactDrawingTables()
                 ' This closing message appears only after the brace step has copied.
                 MessageBox.Show(ma.ml.µЌ(), ma.ml.ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
             End If
@@ -315,7 +315,7 @@ KaisuOK12:
         Next kCount
         CheckＤＦ床面積.Checked = False
         ma.mh.HozonCHK = True
-        tll()
+        CompactDrawingTables()
         GamenSaihyoji()
         戻るToolStripMenuItem.Enabled = False
         ToolStrip戻る.Enabled = False
@@ -339,7 +339,7 @@ KaisuOK12:
         Next kCount
         CheckＤＦ床面積.Checked = False
         ma.mh.HozonCHK = True
-        tll()
+        CompactDrawingTables()
         GamenSaihyoji()
         戻るToolStripMenuItem.Enabled = False
         ToolStrip戻る.Enabled = False
@@ -365,7 +365,7 @@ KaisuOK12:
         Next kCount
         CheckＤＦ床面積.Checked = False
         ma.mh.HozonCHK = True
-        tll()
+        CompactDrawingTables()
         GamenSaihyoji()
         戻るToolStripMenuItem.Enabled = False
         ToolStrip戻る.Enabled = False
@@ -390,7 +390,7 @@ KaisuOK12:
         Next kCount
         CheckＤＦ床面積.Checked = False
         ma.mh.HozonCHK = True
-        tll()
+        CompactDrawingTables()
         GamenSaihyoji()
         戻るToolStripMenuItem.Enabled = False
         ToolStrip戻る.Enabled = False

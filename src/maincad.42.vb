@@ -152,8 +152,8 @@ Partial Public Class maincad
                 Label壁量Ｘ.Text = ""
                 Label壁量Ｙ.Text = ""
         End Select
-        ' tdh runs only for the single-floor cases 1 to 6, never after the all-floor clear.
-        If sender.Text < 7 Then tdh()
+        ' CompactJusokuData runs only for the single-floor cases 1 to 6, never after the all-floor clear.
+        If sender.Text < 7 Then CompactJusokuData()
         ' JusokuChk is cleared only when the count is zero. Since cases 1 to 6 never lower the
         ' count, this is reached through case 7 or when there were no records at all.
         If JusokuCount = 0 Then JusokuChk = False
@@ -180,11 +180,11 @@ Partial Public Class maincad
                 Next
             End If
         Next
-        ' Unlike the handler above, there is no match check here, so the flag, tll and the redraw
+        ' Unlike the handler above, there is no match check here, so the flag, CompactDrawingTables and the redraw
         ' run after every confirmed deletion even if no row was cleared.
         HozonCHK = True
-        ' tll runs after the rows are zeroed and before the redraw.
-        Call tll()
+        ' CompactDrawingTables runs after the rows are zeroed and before the redraw.
+        Call CompactDrawingTables()
         Call GamenSaihyoji()
         Me.戻るToolStripMenuItem.Enabled = False
         Me.ToolStrip戻る.Enabled = False
@@ -203,7 +203,7 @@ Partial Public Class maincad
             End If
         Next
         HozonCHK = True
-        Call tll()
+        Call CompactDrawingTables()
         '全体再表示
         Call GamenSaihyoji()
         Me.戻るToolStripMenuItem.Enabled = False
@@ -223,7 +223,7 @@ Partial Public Class maincad
             End If
         Next
         HozonCHK = True
-        Call tll()
+        Call CompactDrawingTables()
         '全体再表示
         Call GamenSaihyoji()
         Me.戻るToolStripMenuItem.Enabled = False
@@ -244,7 +244,7 @@ Partial Public Class maincad
             End If
         Next
         HozonCHK = True
-        Call tll()
+        Call CompactDrawingTables()
         '全体再表示
         Call GamenSaihyoji()
         Me.戻るToolStripMenuItem.Enabled = False

@@ -133,7 +133,7 @@ Partial Public Class maincad
         mh.HozonCHK = True
 
         ' The plan is redrawn only after every row has been processed.
-        Call tll()
+        Call CompactDrawingTables()
         Call GamenSaihyoji()
         戻るToolStripMenuItem.Enabled = False
         ' Undo is turned off in both the menu and the toolbar so the two stay in step.
@@ -254,7 +254,7 @@ Partial Public Class maincad
         Next
 
         mh.HozonCHK = True
-        Call tll()
+        Call CompactDrawingTables()
         Call GamenSaihyoji()
 
         戻るToolStripMenuItem.Enabled = False
@@ -276,7 +276,7 @@ Partial Public Class maincad
                 ' The plan is redrawn with KabeSiyoHyoji = 1 and the brace panel shown before the
                 ' question, so the user decides while looking at that view.
                 mh.KabeSiyoHyoji = 1
-                Call tek()
+                Call LayoutSujikaiLegendPanel()
                 Panel筋かい表.Visible = True
                 Call GamenSaihyoji()
                 ' The default button is No, so pressing Enter cancels; any answer other than No
@@ -316,15 +316,15 @@ Partial Public Class maincad
 
                 ' This reset and redraw run whether or not the user answered Yes.
                 mh.KabeSiyoHyoji = 0
-                Call tll()
+                Call CompactDrawingTables()
 
                 標準壁表示ToolStripMenuItem.Checked = True
                 斜め壁表示ToolStripMenuItem.Checked = False
 
-                ' The panel is hidden while tel runs, then its visibility is set from the
+                ' The panel is hidden while LayoutSujikaiCountPanel runs, then its visibility is set from the
                 ' sub-panel menu check.
                 Panel筋かい表.Visible = False
-                Call tel()
+                Call LayoutSujikaiCountPanel()
                 If サブパネルToolStripMenuItem.Checked Then
                     Panel筋かい表.Visible = True
                 Else
@@ -339,7 +339,7 @@ Partial Public Class maincad
             ' Same steps as case 1 except for the message and the 100 mm limit.
             Case 2
                 mh.KabeSiyoHyoji = 1
-                Call tek()
+                Call LayoutSujikaiLegendPanel()
                 Panel筋かい表.Visible = True
                 Call GamenSaihyoji()
                 If MessageBox.Show(ml.Panel壁倍率1_Click_23, ml.kfm(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> Windows.Forms.DialogResult.No Then
@@ -373,13 +373,13 @@ Partial Public Class maincad
                 End If
 
                 mh.KabeSiyoHyoji = 0
-                Call tll()
+                Call CompactDrawingTables()
 
                 標準壁表示ToolStripMenuItem.Checked = True
                 斜め壁表示ToolStripMenuItem.Checked = False
 
                 Panel筋かい表.Visible = False
-                Call tel()
+                Call LayoutSujikaiCountPanel()
                 If サブパネルToolStripMenuItem.Checked Then
                     Panel筋かい表.Visible = True
                 Else

@@ -25,7 +25,7 @@ Partial Public Class maincad
                     End If
                 Next
                 MH.HozonCHK = True
-                Call tll()
+                Call CompactDrawingTables()
                 GamenSaihyoji()
 
 
@@ -43,7 +43,7 @@ Partial Public Class maincad
                     End If
                 Next
                 MH.HozonCHK = True
-                Call tll()
+                Call CompactDrawingTables()
                 GamenSaihyoji()
 
             Case 3
@@ -59,7 +59,7 @@ Partial Public Class maincad
                     End If
                 Next
                 MH.HozonCHK = True
-                Call tll()
+                Call CompactDrawingTables()
                 GamenSaihyoji()
 
             Case 4
@@ -75,7 +75,7 @@ Partial Public Class maincad
                     End If
                 Next
                 MH.HozonCHK = True
-                Call tll()
+                Call CompactDrawingTables()
                 GamenSaihyoji()
 
         End Select
@@ -99,7 +99,7 @@ Partial Public Class maincad
             End If
         Next
         MH.HozonCHK = True
-        Call tll()
+        Call CompactDrawingTables()
         GamenSaihyoji()
         戻るToolStripMenuItem.Enabled = False
         ToolStrip戻る.Enabled = False
@@ -325,7 +325,7 @@ Partial Public Class maincad
         ' The search loop leaves i at SinCount + 1 when no grid line has a value in column 8, so
         ' this is true only when some line is already marked.
         If i <= MH.SinCount Then
-            ' Yes is the default button. Answering No keeps the existing marks, and tgg then adds
+            ' Yes is the default button. Answering No keeps the existing marks, and MarkTorisinWithKabe then adds
             ' new marks on top of them.
             If MessageBox.Show(ML.µΰ, ML.kfm, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
                 ' Columns 0 to 4, 7, 9 and 18 are kept, which preserves the line's type,
@@ -345,7 +345,7 @@ Partial Public Class maincad
         End If
 
         ' Marks must be set before TairyokukabeSantei runs, because the recalculation reads them.
-        Call tgg()
+        Call MarkTorisinWithKabe()
         MH.TairyokukabeSantei()
         MH.JikuHyoji = 0
         GamenSaihyoji()
@@ -358,7 +358,7 @@ Partial Public Class maincad
     ''' Marks grid lines that have a wall on them in SinData column 8. It only sets marks and never
     ''' clears them, so earlier marks stay unless the caller resets them.
     ''' </summary>
-    Private Sub tgg()
+    Private Sub MarkTorisinWithKabe()
 
         Dim ic As Integer = 0
         Dim ic2 As Integer = 0

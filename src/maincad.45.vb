@@ -47,7 +47,7 @@ Partial Public Class maincad
             End If
         Next i
         ' Existing type 14 lines pick a different question; answering No to either returns before
-        ' tgh runs.
+        ' CreateYukaKukakuFromGrid runs.
         If i <= mh.LineCount Then
             If MessageBox.Show(ml.µή(), ml.kfm(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.No Then
                 Exit Sub
@@ -58,11 +58,11 @@ Partial Public Class maincad
             End If
         End If
 
-        Call tgh()
+        Call CreateYukaKukakuFromGrid()
 
         MessageBox.Show(ml.µί(), ml.ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information)
         RadioButtonＸ方向.Checked = True
-        Call tnm()
+        Call CheckYukaKukakuKabeGHWidths()
         mh.JikuHyoji = 0
 
 

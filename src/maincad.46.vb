@@ -4,7 +4,7 @@ Partial Public Class maincad
     '********************************************************************************
     '　開口内の床の面積 計算 
     '********************************************************************************
-    Private Sub tgh()
+    Private Sub CreateYukaKukakuFromGrid()
         Dim i, j As Integer
         Dim s As String
         Dim x1, y1, x2, y2 As Single
@@ -22,7 +22,7 @@ Partial Public Class maincad
         ymin = 0
         ymax = 0
 
-        ' Sections from an earlier run (type 14, in both directions) are zeroed here, and tll
+        ' Sections from an earlier run (type 14, in both directions) are zeroed here, and CompactDrawingTables
         ' then packs them out of the table before the new sections are appended.
         For tteno = 0 To mh.LineCount
             If mh.CadData(tteno, 0) = 14 Then
@@ -34,7 +34,7 @@ Partial Public Class maincad
 
         mh.HozonCHK = True      'データ編集の時にセーブの確認をする
 
-        Call tll()
+        Call CompactDrawingTables()
         ListBox1.Items.Clear()
 
 

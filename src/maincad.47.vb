@@ -42,7 +42,7 @@ Partial Public Class maincad
                 ' This flag is set after every edit here. The range-delete command asks for
                 ' confirmation when it is set.
                 mh.HozonCHK = True
-                tll()
+                CompactDrawingTables()
                 GamenSaihyoji()
 
             Case 2
@@ -60,7 +60,7 @@ Partial Public Class maincad
                     End If
                 Next
                 mh.HozonCHK = True
-                tll()
+                CompactDrawingTables()
                 GamenSaihyoji()
 
             Case 3
@@ -80,7 +80,7 @@ Partial Public Class maincad
                     End If
                 Next
                 mh.HozonCHK = True
-                tll()
+                CompactDrawingTables()
                 GamenSaihyoji()
         End Select
 
@@ -255,7 +255,7 @@ Partial Public Class maincad
                 End If
 
                 mh.HozonCHK = True
-                tll()
+                CompactDrawingTables()
                 GamenSaihyoji()
 
                 If SakujoCount = 0 Then
@@ -266,7 +266,7 @@ Partial Public Class maincad
                     Else
                         MessageBox.Show(ml.µΟ() & YosoSakujoCount & ml.orj(), ml.ғ(), MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
                     End If
-                    ' The counts are read again after tll() and GamenSaihyoji(). Any drop from the
+                    ' The counts are read again after CompactDrawingTables() and GamenSaihyoji(). Any drop from the
                     ' earlier values is reported as removed.
                     If Kaku4Mae = mh.Kaku4Count Then
                         MessageBox.Show(ml.µΠ(), ml.ғ(), MessageBoxButtons.OK, MessageBoxIcon.Asterisk)

@@ -115,18 +115,18 @@ TUTIKABS:
                     ' set. Otherwise this branch leaves the lists as they are.
                     If KabeNyuryokujiSiyouChk = True Then
                         If Radio軸組工法.Checked = True Then
-                            Call tfi()
+                            Call ListJikugumiKabeMemo()
                         Else
-                            Call tfj()
+                            Call ListWakugumiKabeMemo()
                         End If
                     End If
                 ElseIf WorkStyle = 34 Then
                     ListBox8.Items.Clear()
                     ListBox8.Visible = False
                 ElseIf WorkStyle >= 25 And WorkStyle <= 30 Or WorkStyle = 78 Then
-                    Call tfl()
+                    Call ListSpanBunkatuPositions()
                 ElseIf WorkStyle >= 40 And WorkStyle <= 59 Then
-                    Call tfk()
+                    Call ListTokusyuKabeYoso()
                 End If
                 ' This prompt comes after the rate lists above have already been rebuilt.
                 ' Answering No exits with the menu still checked and TutiKABEBairituChk unchanged.
@@ -287,7 +287,7 @@ TUTIKASKIP:
                 If JikuHyoji = 0 Then
                     Call GamenSaihyoji()
                 ElseIf JikuHyoji = 1 Or JikuHyoji = 2 Then
-                    Call tcr()
+                    Call DrawJikugumiView()
                 End If
             Case 2 '任意軸名ToolStripMenuItem_Click
                 環境設定内容ToolStripMenuItem.Checked = False
@@ -299,7 +299,7 @@ TUTIKASKIP:
                 If JikuHyoji = 0 Then
                     Call GamenSaihyoji()
                 ElseIf JikuHyoji = 1 Or JikuHyoji = 2 Then
-                    Call tcr()
+                    Call DrawJikugumiView()
                 End If
             Case 3 'デフォルトToolStripMenuItem_Click
                 環境設定内容ToolStripMenuItem.Checked = False
@@ -311,7 +311,7 @@ TUTIKASKIP:
                 If JikuHyoji = 0 Then
                     Call GamenSaihyoji()
                 ElseIf JikuHyoji = 1 Or JikuHyoji = 2 Then
-                    Call tcr()
+                    Call DrawJikugumiView()
                 End If
         End Select
     End Sub

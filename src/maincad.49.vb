@@ -33,7 +33,7 @@ Partial Public Class maincad
         Select Case sender.Tag
             Case Is = 1
                 KabeSiyoHyoji = 0
-                Call tel()
+                Call LayoutSujikaiCountPanel()
                 標準壁表示ToolStripMenuItem.Checked = True
                 斜め壁表示ToolStripMenuItem.Checked = False
                 ' In standard wall display the table is shown only with the timber frame method,
@@ -53,8 +53,8 @@ Partial Public Class maincad
                 KabeSiyoHyoji = 1
                 標準壁表示ToolStripMenuItem.Checked = False
                 斜め壁表示ToolStripMenuItem.Checked = True
-                Call tek()
-                ' Outside work mode 1 the check marks and tek() still take effect, but the table
+                Call LayoutSujikaiLegendPanel()
+                ' Outside work mode 1 the check marks and LayoutSujikaiLegendPanel() still take effect, but the table
                 ' and redraw are skipped.
                 If WorkSentakuSyile <> 1 Then Exit Sub
                 Panel筋かい表.Visible = True
@@ -73,12 +73,12 @@ Partial Public Class maincad
             End If
         Else
             筋かい方向表示ToolStripMenuItem.Checked = True
-            ' tel or tek is run, matching the wall display mode, only in work mode 1.
+            ' LayoutSujikaiCountPanel or LayoutSujikaiLegendPanel is run, matching the wall display mode, only in work mode 1.
             If WorkSentakuSyile = 1 Then
                 If KabeSiyoHyoji = 0 Then
-                    Call tel()
+                    Call LayoutSujikaiCountPanel()
                 ElseIf KabeSiyoHyoji = 1 Then
-                    Call tek()
+                    Call LayoutSujikaiLegendPanel()
                 End If
                 If サブパネルToolStripMenuItem.Checked = True Then
                     Panel筋かい表.Visible = True
@@ -178,9 +178,9 @@ Partial Public Class maincad
         Me.GroupBox2.Enabled = False
         Me.ToolStrip1.Enabled = False
         main_bord.Enabled = False
-        Call tdr()
-        Call tdq()
-        Call tds()
+        Call CalcTyokaKabeRitu()
+        Call CalcTyokaHasiraRitu()
+        Call CalcSumiKadoData()
         SankozuSansyo.Show()
 
 
@@ -463,7 +463,7 @@ Partial Public Class maincad
         Kakomi(3) = Int(Math.Round(MaxWidthX2(Kaisu) - MaxWidthX1(Kaisu)))
         Kakomi(4) = Int(Math.Round(MaxWidthY2(Kaisu) - MaxWidthY1(Kaisu)))
         '外枠
-        iny.DrawRectangle(kakomiPen, Kakomi(1), Kakomi(2), Kakomi(3), Kakomi(4))
+        CanvasGraphics.DrawRectangle(kakomiPen, Kakomi(1), Kakomi(2), Kakomi(3), Kakomi(4))
         ' Set after the rectangle, so the frame keeps the thin default pen and only the corner
         ' circles are thick.
         kakomiPen.Width = 50.0!
@@ -474,10 +474,10 @@ Partial Public Class maincad
         Kakomi(3) = Int(MaxWidthX2(Kaisu))
         Kakomi(4) = Int(MaxWidthY2(Kaisu))
         ' A 100 by 100 box shifted by 50 centres each circle on a frame corner.
-        iny.DrawEllipse(kakomiPen, Kakomi(1) - 50, Kakomi(2) - 50, 100, 100)
-        iny.DrawEllipse(kakomiPen, Kakomi(1) - 50, Kakomi(4) - 50, 100, 100)
-        iny.DrawEllipse(kakomiPen, Kakomi(3) - 50, Kakomi(4) - 50, 100, 100)
-        iny.DrawEllipse(kakomiPen, Kakomi(3) - 50, Kakomi(2) - 50, 100, 100)
+        CanvasGraphics.DrawEllipse(kakomiPen, Kakomi(1) - 50, Kakomi(2) - 50, 100, 100)
+        CanvasGraphics.DrawEllipse(kakomiPen, Kakomi(1) - 50, Kakomi(4) - 50, 100, 100)
+        CanvasGraphics.DrawEllipse(kakomiPen, Kakomi(3) - 50, Kakomi(4) - 50, 100, 100)
+        CanvasGraphics.DrawEllipse(kakomiPen, Kakomi(3) - 50, Kakomi(2) - 50, 100, 100)
         fontH = 250
         ' The font is 250 at a scaleFactor of 0.04 or less and shrinks in inverse proportion above
         ' it. For example, 0.08 gives Fix(250*0.04/0.08)=125.
@@ -485,37 +485,37 @@ Partial Public Class maincad
         mojifonto = New System.Drawing.Font(ml.kty, fontH, FontStyle.Regular)
         sf = New StringFormat
         ' Flips Y for the labels, so every label Y below is negated. The same flip further down
-        ' restores the transform, and the two calls must stay paired or later drawing on iny comes
+        ' restores the transform, and the two calls must stay paired or later drawing on CanvasGraphics comes
         ' out mirrored.
-        iny.ScaleTransform(1.0!, -1.0!)
+        CanvasGraphics.ScaleTransform(1.0!, -1.0!)
         moji = ml.ozs
-        s = iny.MeasureString(moji, mojifonto, 4000, sf)
+        s = CanvasGraphics.MeasureString(moji, mojifonto, 4000, sf)
         ' The label's right edge ends 80 units left of X1. For example, X1=1000 and a width of
         ' 312.4 give X=1000-80-312=608.
         OzTextX = Int(MaxWidthX1(Kaisu)) - 80 - Math.Round(s.Width, 0)
         ' Flipped Y -Y1+80 is world Y1-80, and the text grows away from the frame, so this label
         ' sits 80 units outside the Y1 edge.
         OzTextY = -Int(MaxWidthY1(Kaisu)) + 80
-        iny.DrawString(moji, mojifonto, Brushes.Red, OzTextX, OzTextY)
+        CanvasGraphics.DrawString(moji, mojifonto, Brushes.Red, OzTextX, OzTextY)
         moji = ml.ozt
-        s = iny.MeasureString(moji, mojifonto, 4000, sf)
+        s = CanvasGraphics.MeasureString(moji, mojifonto, 4000, sf)
         OzTextX = Int(MaxWidthX1(Kaisu)) - 80 - Math.Round(s.Width, 0)
         ' Subtracting the text height puts the whole label beyond the Y2 edge, spanning world
         ' Y2+80 to Y2+80+height.
         OzTextY = -Int(MaxWidthY2(Kaisu)) - 80 - Math.Round(s.Height, 0)
-        iny.DrawString(moji, mojifonto, Brushes.Red, OzTextX, OzTextY)
+        CanvasGraphics.DrawString(moji, mojifonto, Brushes.Red, OzTextX, OzTextY)
         moji = ml.ozu
-        s = iny.MeasureString(moji, mojifonto, 4000, sf)
+        s = CanvasGraphics.MeasureString(moji, mojifonto, 4000, sf)
         OzTextX = Int(MaxWidthX2(Kaisu)) + 80
         OzTextY = -Int(MaxWidthY2(Kaisu)) - 80 - Math.Round(s.Height, 0)
-        iny.DrawString(moji, mojifonto, Brushes.Red, OzTextX, OzTextY)
+        CanvasGraphics.DrawString(moji, mojifonto, Brushes.Red, OzTextX, OzTextY)
         moji = ml.ozv
-        s = iny.MeasureString(moji, mojifonto, 4000, sf)
+        s = CanvasGraphics.MeasureString(moji, mojifonto, 4000, sf)
         OzTextX = Int(MaxWidthX2(Kaisu)) + 80
         OzTextY = -Int(MaxWidthY1(Kaisu)) + 80
-        iny.DrawString(moji, mojifonto, Brushes.Red, OzTextX, OzTextY)
+        CanvasGraphics.DrawString(moji, mojifonto, Brushes.Red, OzTextX, OzTextY)
 
-        iny.ScaleTransform(1.0!, -1.0!)
+        CanvasGraphics.ScaleTransform(1.0!, -1.0!)
         sf.Dispose()
         mojifonto.Dispose()
         kakomiPen.Dispose()

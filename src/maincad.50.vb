@@ -11,7 +11,7 @@ Partial Public Class maincad
 	''' within 0.04 of the rounded values, refreshes the area panel, and for KeisanHoho 11 computes
 	''' JisinjiKabeRyo per floor. The arrays are used at indices 1 to 3 only.
 	''' </summary>
-	Private Sub tgj()
+	Private Sub RecalcSinseiMenseki()
         Dim ja As Integer
         Dim jb, jc, jd, je, jf, jg, jh As Single()
         Dim ji(3) As Single

@@ -11,7 +11,7 @@ Partial Public Class maincad
     ''' with the computed area. The box range is kept to ±0.1 of that area, and the box value is
     ''' written back to MaxKaberituMenseki.
     ''' </summary>
-    Private Sub tgk()
+    Private Sub FillKaberituMenseki()
         Dim i As Integer
         Dim j As Integer
         Dim kab(3, 3) As Single
@@ -182,24 +182,24 @@ Partial Public Class maincad
             End If
         End If
 
-        ' Sides with no area on storey ilt get a zero required wall and ratio. Sides 3 (top) and 2
+        ' Sides with no area on storey CheckSheetKai get a zero required wall and ratio. Sides 3 (top) and 2
         ' (bottom) clear the X arrays at 1 and 0. Sides 0 (left) and 1 (right) clear the Y arrays
         ' at 0 and 1.
-        If mh.MaxTakakuMenseki(ilt, 3) = 0 Then
-            mh.HituyoKabe1P4X(ilt, 1) = 0
-            mh.JusokuRituX(ilt, 1) = 0
+        If mh.MaxTakakuMenseki(CheckSheetKai, 3) = 0 Then
+            mh.HituyoKabe1P4X(CheckSheetKai, 1) = 0
+            mh.JusokuRituX(CheckSheetKai, 1) = 0
         End If
-        If mh.MaxTakakuMenseki(ilt, 2) = 0 Then
-            mh.HituyoKabe1P4X(ilt, 0) = 0
-            mh.JusokuRituX(ilt, 0) = 0
+        If mh.MaxTakakuMenseki(CheckSheetKai, 2) = 0 Then
+            mh.HituyoKabe1P4X(CheckSheetKai, 0) = 0
+            mh.JusokuRituX(CheckSheetKai, 0) = 0
         End If
-        If mh.MaxTakakuMenseki(ilt, 0) = 0 Then
-            mh.HituyoKabe1P4Y(ilt, 0) = 0
-            mh.JusokuRituY(ilt, 0) = 0
+        If mh.MaxTakakuMenseki(CheckSheetKai, 0) = 0 Then
+            mh.HituyoKabe1P4Y(CheckSheetKai, 0) = 0
+            mh.JusokuRituY(CheckSheetKai, 0) = 0
         End If
-        If mh.MaxTakakuMenseki(ilt, 1) = 0 Then
-            mh.HituyoKabe1P4Y(ilt, 1) = 0
-            mh.JusokuRituY(ilt, 1) = 0
+        If mh.MaxTakakuMenseki(CheckSheetKai, 1) = 0 Then
+            mh.HituyoKabe1P4Y(CheckSheetKai, 1) = 0
+            mh.JusokuRituY(CheckSheetKai, 1) = 0
         End If
 
         ' kab is indexed by storey, 1 to Kaidate+1; row 0 is never used. Its columns match the

@@ -5,67 +5,67 @@ Partial Public Class maincad
     ''' The segment goes into row BunkatuCount, with columns 1-2 as the start and 3-4 as the end.
     ''' BunkatuCount is not advanced here.
     ''' </summary>
-    Private Sub tgo()
+    Private Sub StoreBunkatuLine()
         '入力データによる図面の書きだし
-        If Int(imm * 10) / 10 = Int(imo * 10) / 10 Then
-            ' Horizontal rows store imm as both y values and put the smaller x first.
-            If imi < imk Then
+        If Int(DragStartY * 10) / 10 = Int(DragEndY * 10) / 10 Then
+            ' Horizontal rows store DragStartY as both y values and put the smaller x first.
+            If DragStartX < DragEndX Then
                 ' Stored values use Int(v*10+0.1)/10, so a value within 0.01 below the next tenth
                 ' rounds up. For example, 12.395 gives 12.4 and 12.35 gives 12.3. Int floors, so
                 ' negative values move toward the lower tenth.
-                BunkatuData(BunkatuCount, 1) = Int(imi * 10 + 0.1) / 10
-                BunkatuData(BunkatuCount, 2) = Int(imm * 10 + 0.1) / 10
-                BunkatuData(BunkatuCount, 3) = Int(imk * 10 + 0.1) / 10
-                BunkatuData(BunkatuCount, 4) = Int(imm * 10 + 0.1) / 10
+                BunkatuData(BunkatuCount, 1) = Int(DragStartX * 10 + 0.1) / 10
+                BunkatuData(BunkatuCount, 2) = Int(DragStartY * 10 + 0.1) / 10
+                BunkatuData(BunkatuCount, 3) = Int(DragEndX * 10 + 0.1) / 10
+                BunkatuData(BunkatuCount, 4) = Int(DragStartY * 10 + 0.1) / 10
             Else
-                BunkatuData(BunkatuCount, 1) = Int(imk * 10 + 0.1) / 10
-                BunkatuData(BunkatuCount, 2) = Int(imm * 10 + 0.1) / 10
-                BunkatuData(BunkatuCount, 3) = Int(imi * 10 + 0.1) / 10
-                BunkatuData(BunkatuCount, 4) = Int(imm * 10 + 0.1) / 10
+                BunkatuData(BunkatuCount, 1) = Int(DragEndX * 10 + 0.1) / 10
+                BunkatuData(BunkatuCount, 2) = Int(DragStartY * 10 + 0.1) / 10
+                BunkatuData(BunkatuCount, 3) = Int(DragStartX * 10 + 0.1) / 10
+                BunkatuData(BunkatuCount, 4) = Int(DragStartY * 10 + 0.1) / 10
             End If
-        ElseIf Int(imi * 10) / 10 = Int(imk * 10) / 10 Then
-            ' Vertical rows store imi as both x values and put the smaller y first.
-            If imm < imo Then
-                BunkatuData(BunkatuCount, 1) = Int(imi * 10 + 0.1) / 10
-                BunkatuData(BunkatuCount, 2) = Int(imm * 10 + 0.1) / 10
-                BunkatuData(BunkatuCount, 3) = Int(imi * 10 + 0.1) / 10
-                BunkatuData(BunkatuCount, 4) = Int(imo * 10 + 0.1) / 10
+        ElseIf Int(DragStartX * 10) / 10 = Int(DragEndX * 10) / 10 Then
+            ' Vertical rows store DragStartX as both x values and put the smaller y first.
+            If DragStartY < DragEndY Then
+                BunkatuData(BunkatuCount, 1) = Int(DragStartX * 10 + 0.1) / 10
+                BunkatuData(BunkatuCount, 2) = Int(DragStartY * 10 + 0.1) / 10
+                BunkatuData(BunkatuCount, 3) = Int(DragStartX * 10 + 0.1) / 10
+                BunkatuData(BunkatuCount, 4) = Int(DragEndY * 10 + 0.1) / 10
             Else
-                BunkatuData(BunkatuCount, 1) = Int(imi * 10 + 0.1) / 10
-                BunkatuData(BunkatuCount, 2) = Int(imo * 10 + 0.1) / 10
-                BunkatuData(BunkatuCount, 3) = Int(imi * 10 + 0.1) / 10
-                BunkatuData(BunkatuCount, 4) = Int(imm * 10 + 0.1) / 10
+                BunkatuData(BunkatuCount, 1) = Int(DragStartX * 10 + 0.1) / 10
+                BunkatuData(BunkatuCount, 2) = Int(DragEndY * 10 + 0.1) / 10
+                BunkatuData(BunkatuCount, 3) = Int(DragStartX * 10 + 0.1) / 10
+                BunkatuData(BunkatuCount, 4) = Int(DragStartY * 10 + 0.1) / 10
             End If
         Else
             '入力データによる図面の書きだし
-            If Math.Abs(imi - imk) >= Math.Abs(imm - imo) Then
-                If imi < imk Then
-                    BunkatuData(BunkatuCount, 1) = Int(imi * 10 + 0.1) / 10
-                    BunkatuData(BunkatuCount, 2) = Int(imm * 10 + 0.1) / 10
-                    BunkatuData(BunkatuCount, 3) = Int(imk * 10 + 0.1) / 10
-                    BunkatuData(BunkatuCount, 4) = Int(imo * 10 + 0.1) / 10
+            If Math.Abs(DragStartX - DragEndX) >= Math.Abs(DragStartY - DragEndY) Then
+                If DragStartX < DragEndX Then
+                    BunkatuData(BunkatuCount, 1) = Int(DragStartX * 10 + 0.1) / 10
+                    BunkatuData(BunkatuCount, 2) = Int(DragStartY * 10 + 0.1) / 10
+                    BunkatuData(BunkatuCount, 3) = Int(DragEndX * 10 + 0.1) / 10
+                    BunkatuData(BunkatuCount, 4) = Int(DragEndY * 10 + 0.1) / 10
                 Else
-                    BunkatuData(BunkatuCount, 1) = Int(imk * 10 + 0.1) / 10
-                    BunkatuData(BunkatuCount, 2) = Int(imo * 10 + 0.1) / 10
-                    BunkatuData(BunkatuCount, 3) = Int(imi * 10 + 0.1) / 10
-                    BunkatuData(BunkatuCount, 4) = Int(imm * 10 + 0.1) / 10
+                    BunkatuData(BunkatuCount, 1) = Int(DragEndX * 10 + 0.1) / 10
+                    BunkatuData(BunkatuCount, 2) = Int(DragEndY * 10 + 0.1) / 10
+                    BunkatuData(BunkatuCount, 3) = Int(DragStartX * 10 + 0.1) / 10
+                    BunkatuData(BunkatuCount, 4) = Int(DragStartY * 10 + 0.1) / 10
                 End If
             Else
-                If imm < imo Then
-                    BunkatuData(BunkatuCount, 1) = Int(imi * 10 + 0.1) / 10
-                    BunkatuData(BunkatuCount, 2) = Int(imm * 10 + 0.1) / 10
-                    BunkatuData(BunkatuCount, 3) = Int(imk * 10 + 0.1) / 10
-                    BunkatuData(BunkatuCount, 4) = Int(imo * 10 + 0.1) / 10
+                If DragStartY < DragEndY Then
+                    BunkatuData(BunkatuCount, 1) = Int(DragStartX * 10 + 0.1) / 10
+                    BunkatuData(BunkatuCount, 2) = Int(DragStartY * 10 + 0.1) / 10
+                    BunkatuData(BunkatuCount, 3) = Int(DragEndX * 10 + 0.1) / 10
+                    BunkatuData(BunkatuCount, 4) = Int(DragEndY * 10 + 0.1) / 10
                 Else
-                    BunkatuData(BunkatuCount, 1) = Int(imk * 10 + 0.1) / 10
-                    BunkatuData(BunkatuCount, 2) = Int(imo * 10 + 0.1) / 10
-                    BunkatuData(BunkatuCount, 3) = Int(imi * 10 + 0.1) / 10
-                    BunkatuData(BunkatuCount, 4) = Int(imm * 10 + 0.1) / 10
+                    BunkatuData(BunkatuCount, 1) = Int(DragEndX * 10 + 0.1) / 10
+                    BunkatuData(BunkatuCount, 2) = Int(DragEndY * 10 + 0.1) / 10
+                    BunkatuData(BunkatuCount, 3) = Int(DragStartX * 10 + 0.1) / 10
+                    BunkatuData(BunkatuCount, 4) = Int(DragStartY * 10 + 0.1) / 10
                 End If
             End If
         End If
     End Sub
-    Private Sub tgp()
+    Private Sub ToggleOffsetBordDialog()
         ' The flag is cleared before closing, so the next call opens the dialog again.
         If HeikoHukusyaChk Then
 
@@ -82,13 +82,13 @@ Partial Public Class maincad
 
             OffsetBord.Close()
         Else
-            tec()
+            DisableMainMenusAndBoard()
             HiutiChk = 2
             OffsetBord.Show()
 
         End If
     End Sub
-    Private Sub the()
+    Private Sub ToggleOffsetBordMenuLock()
         '処理中のメニュー使用不可
         If HeikoHukusyaChk = False Then
 

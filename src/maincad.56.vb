@@ -4,12 +4,12 @@ Partial Public Class maincad
     Private inq As Boolean
 
     ''' <summary>
-    ''' Snaps the click point (imq, imr) to the nearest endpoint found within Gosa on each axis,
-    ''' then sets inq. If nothing qualifies it beeps and leaves imq and imr as they were. The search
+    ''' Snaps the click point (ClickX, ClickY) to the nearest endpoint found within Gosa on each axis,
+    ''' then sets inq. If nothing qualifies it beeps and leaves ClickX and ClickY as they were. The search
     ''' order is: background DXF data, then CadData lines, then the area, wall-table or division
     ''' data for the current WorkSentakuSyile, then imz.
     ''' </summary>
-    Private Sub thf()
+    Private Sub SnapToNearestEndPoint()
 
         On Error GoTo ERRORR
 
@@ -55,8 +55,8 @@ Partial Public Class maincad
                         ' Matching uses a square window, not a circle. With Gosa = 10, a point
                         ' offset by (10, 10) passes the test and is stored with distance 14.14,
                         ' which is larger than Gosa.
-                        If imq - mh.Gosa <= mh.DxfData1(I, J * 2 - 1) And mh.DxfData1(I, J * 2 - 1) <= imq + mh.Gosa _
-                            And imr - mh.Gosa <= mh.DxfData1(I, J * 2) And mh.DxfData1(I, J * 2) <= imr + mh.Gosa Then
+                        If ClickX - mh.Gosa <= mh.DxfData1(I, J * 2 - 1) And mh.DxfData1(I, J * 2 - 1) <= ClickX + mh.Gosa _
+                            And ClickY - mh.Gosa <= mh.DxfData1(I, J * 2) And mh.DxfData1(I, J * 2) <= ClickY + mh.Gosa Then
 
                             SENCOUNT = SENCOUNT + 1
 
@@ -67,7 +67,7 @@ Partial Public Class maincad
                             ' This is the Euclidean distance from the click. For a click at (100,
                             ' 50) and an endpoint at (106, 58), it is the square root of 36 + 64,
                             ' which is 10.
-                            XYZ(SENCOUNT, 2) = Math.Sqrt((imq - mh.DxfData1(I, J * 2 - 1)) ^ 2 + (imr - mh.DxfData1(I, J * 2)) ^ 2)
+                            XYZ(SENCOUNT, 2) = Math.Sqrt((ClickX - mh.DxfData1(I, J * 2 - 1)) ^ 2 + (ClickY - mh.DxfData1(I, J * 2)) ^ 2)
 
                             ' The search stops at the 20th candidate. The result is the nearest of
                             ' the first 20 points found in scan order, not of every point in
@@ -87,8 +87,8 @@ Partial Public Class maincad
 
                 For I = 1 To CInt(mh.DxfData2count)
                     For J = 1 To 2
-                        If imq - mh.Gosa <= mh.DxfData2(I, J * 2 - 1) And mh.DxfData2(I, J * 2 - 1) <= imq + mh.Gosa _
-                            And imr - mh.Gosa <= mh.DxfData2(I, J * 2) And mh.DxfData2(I, J * 2) <= imr + mh.Gosa Then
+                        If ClickX - mh.Gosa <= mh.DxfData2(I, J * 2 - 1) And mh.DxfData2(I, J * 2 - 1) <= ClickX + mh.Gosa _
+                            And ClickY - mh.Gosa <= mh.DxfData2(I, J * 2) And mh.DxfData2(I, J * 2) <= ClickY + mh.Gosa Then
                             SENCOUNT = SENCOUNT + 1
 
 
@@ -96,7 +96,7 @@ Partial Public Class maincad
                             XYZ(SENCOUNT, 1) = mh.DxfData2(I, J * 2)
 
 
-                            XYZ(SENCOUNT, 2) = Math.Sqrt((imq - mh.DxfData2(I, J * 2 - 1)) ^ 2 + (imr - mh.DxfData2(I, J * 2)) ^ 2)
+                            XYZ(SENCOUNT, 2) = Math.Sqrt((ClickX - mh.DxfData2(I, J * 2 - 1)) ^ 2 + (ClickY - mh.DxfData2(I, J * 2)) ^ 2)
 
                             If SENCOUNT = 20 Then
                                 GoTo ZKANARAZUarimasu
@@ -126,15 +126,15 @@ ZKANARAZUarimasu:
 
             For I = 1 To SENCOUNT
                 If I = 1 Then
-                    imq = XYZ(I, 0)
-                    imr = XYZ(I, 1)
+                    ClickX = XYZ(I, 0)
+                    ClickY = XYZ(I, 1)
                     DSTANCE = XYZ(I, 2)
                 Else
                     ' A strict greater-than keeps the first candidate when two candidates tie, so
                     ' scan order decides ties.
                     If DSTANCE > XYZ(I, 2) Then
-                        imq = XYZ(I, 0)
-                        imr = XYZ(I, 1)
+                        ClickX = XYZ(I, 0)
+                        ClickY = XYZ(I, 1)
                         DSTANCE = XYZ(I, 2)
                     End If
                 End If
@@ -158,8 +158,8 @@ ZKANARAZUarimasu:
                 For I = 1 To CInt(mh.DxfData2count)
 
                     For J = 1 To 2
-                        If imq - mh.Gosa <= mh.DxfData2(I, J * 2 - 1) And mh.DxfData2(I, J * 2 - 1) <= imq + mh.Gosa _
-                            And imr - mh.Gosa <= mh.DxfData2(I, J * 2) And mh.DxfData2(I, J * 2) <= imr + mh.Gosa Then
+                        If ClickX - mh.Gosa <= mh.DxfData2(I, J * 2 - 1) And mh.DxfData2(I, J * 2 - 1) <= ClickX + mh.Gosa _
+                            And ClickY - mh.Gosa <= mh.DxfData2(I, J * 2) And mh.DxfData2(I, J * 2) <= ClickY + mh.Gosa Then
                             SENCOUNT = SENCOUNT + 1
 
 
@@ -167,7 +167,7 @@ ZKANARAZUarimasu:
                             XYZ(SENCOUNT, 1) = mh.DxfData2(I, J * 2)
 
 
-                            XYZ(SENCOUNT, 2) = Math.Sqrt((imq - mh.DxfData2(I, J * 2 - 1)) ^ 2 + (imr - mh.DxfData2(I, J * 2)) ^ 2)
+                            XYZ(SENCOUNT, 2) = Math.Sqrt((ClickX - mh.DxfData2(I, J * 2 - 1)) ^ 2 + (ClickY - mh.DxfData2(I, J * 2)) ^ 2)
 
                             If SENCOUNT = 20 Then
                                 GoTo ZKANARAZUarimasu2
@@ -184,8 +184,8 @@ ZKANARAZUarimasu:
 
                 For I = 1 To CInt(mh.DxfData1count)
                     For J = 1 To 2
-                        If imq - mh.Gosa <= mh.DxfData1(I, J * 2 - 1) And mh.DxfData1(I, J * 2 - 1) <= imq + mh.Gosa _
-                            And imr - mh.Gosa <= mh.DxfData1(I, J * 2) And mh.DxfData1(I, J * 2) <= imr + mh.Gosa Then
+                        If ClickX - mh.Gosa <= mh.DxfData1(I, J * 2 - 1) And mh.DxfData1(I, J * 2 - 1) <= ClickX + mh.Gosa _
+                            And ClickY - mh.Gosa <= mh.DxfData1(I, J * 2) And mh.DxfData1(I, J * 2) <= ClickY + mh.Gosa Then
                             SENCOUNT = SENCOUNT + 1
 
 
@@ -193,7 +193,7 @@ ZKANARAZUarimasu:
                             XYZ(SENCOUNT, 1) = mh.DxfData1(I, J * 2)
 
 
-                            XYZ(SENCOUNT, 2) = Math.Sqrt((imq - mh.DxfData1(I, J * 2 - 1)) ^ 2 + (imr - mh.DxfData1(I, J * 2)) ^ 2)
+                            XYZ(SENCOUNT, 2) = Math.Sqrt((ClickX - mh.DxfData1(I, J * 2 - 1)) ^ 2 + (ClickY - mh.DxfData1(I, J * 2)) ^ 2)
 
                             If SENCOUNT = 20 Then
                                 GoTo ZKANARAZUarimasu2
@@ -208,8 +208,8 @@ ZKANARAZUarimasu:
 
                 For I = 1 To CInt(mh.DxfData3count)
                     For J = 1 To 2
-                        If imq - mh.Gosa <= mh.DxfData3(I, J * 2 - 1) And mh.DxfData3(I, J * 2 - 1) <= imq + mh.Gosa _
-                            And imr - mh.Gosa <= mh.DxfData3(I, J * 2) And mh.DxfData3(I, J * 2) <= imr + mh.Gosa Then
+                        If ClickX - mh.Gosa <= mh.DxfData3(I, J * 2 - 1) And mh.DxfData3(I, J * 2 - 1) <= ClickX + mh.Gosa _
+                            And ClickY - mh.Gosa <= mh.DxfData3(I, J * 2) And mh.DxfData3(I, J * 2) <= ClickY + mh.Gosa Then
                             SENCOUNT = SENCOUNT + 1
 
 
@@ -217,7 +217,7 @@ ZKANARAZUarimasu:
                             XYZ(SENCOUNT, 1) = mh.DxfData3(I, J * 2)
 
 
-                            XYZ(SENCOUNT, 2) = Math.Sqrt((imq - mh.DxfData3(I, J * 2 - 1)) ^ 2 + (imr - mh.DxfData3(I, J * 2)) ^ 2)
+                            XYZ(SENCOUNT, 2) = Math.Sqrt((ClickX - mh.DxfData3(I, J * 2 - 1)) ^ 2 + (ClickY - mh.DxfData3(I, J * 2)) ^ 2)
 
                             If SENCOUNT = 20 Then
                                 GoTo ZKANARAZUarimasu2
@@ -245,13 +245,13 @@ ZKANARAZUarimasu2:
 
             For I = 1 To SENCOUNT
                 If I = 1 Then
-                    imq = XYZ(I, 0)
-                    imr = XYZ(I, 1)
+                    ClickX = XYZ(I, 0)
+                    ClickY = XYZ(I, 1)
                     DSTANCE = XYZ(I, 2)
                 Else
                     If DSTANCE > XYZ(I, 2) Then
-                        imq = XYZ(I, 0)
-                        imr = XYZ(I, 1)
+                        ClickX = XYZ(I, 0)
+                        ClickY = XYZ(I, 1)
                         DSTANCE = XYZ(I, 2)
                     End If
                 End If
@@ -273,8 +273,8 @@ ZKANARAZUarimasu2:
                 For I = 1 To CInt(mh.DxfData3count)
 
                     For J = 1 To 2
-                        If imq - mh.Gosa <= mh.DxfData3(I, J * 2 - 1) And mh.DxfData3(I, J * 2 - 1) <= imq + mh.Gosa _
-                            And imr - mh.Gosa <= mh.DxfData3(I, J * 2) And mh.DxfData3(I, J * 2) <= imr + mh.Gosa Then
+                        If ClickX - mh.Gosa <= mh.DxfData3(I, J * 2 - 1) And mh.DxfData3(I, J * 2 - 1) <= ClickX + mh.Gosa _
+                            And ClickY - mh.Gosa <= mh.DxfData3(I, J * 2) And mh.DxfData3(I, J * 2) <= ClickY + mh.Gosa Then
                             SENCOUNT = SENCOUNT + 1
 
 
@@ -282,7 +282,7 @@ ZKANARAZUarimasu2:
                             XYZ(SENCOUNT, 1) = mh.DxfData3(I, J * 2)
 
 
-                            XYZ(SENCOUNT, 2) = Math.Sqrt((imq - mh.DxfData3(I, J * 2 - 1)) ^ 2 + (imr - mh.DxfData3(I, J * 2)) ^ 2)
+                            XYZ(SENCOUNT, 2) = Math.Sqrt((ClickX - mh.DxfData3(I, J * 2 - 1)) ^ 2 + (ClickY - mh.DxfData3(I, J * 2)) ^ 2)
 
                             If SENCOUNT = 20 Then
                                 GoTo ZKANARAZUarimasu3
@@ -299,8 +299,8 @@ ZKANARAZUarimasu2:
 
                 For I = 1 To CInt(mh.DxfData2count)
                     For J = 1 To 2
-                        If imq - mh.Gosa <= mh.DxfData2(I, J * 2 - 1) And mh.DxfData2(I, J * 2 - 1) <= imq + mh.Gosa _
-                            And imr - mh.Gosa <= mh.DxfData2(I, J * 2) And mh.DxfData2(I, J * 2) <= imr + mh.Gosa Then
+                        If ClickX - mh.Gosa <= mh.DxfData2(I, J * 2 - 1) And mh.DxfData2(I, J * 2 - 1) <= ClickX + mh.Gosa _
+                            And ClickY - mh.Gosa <= mh.DxfData2(I, J * 2) And mh.DxfData2(I, J * 2) <= ClickY + mh.Gosa Then
                             SENCOUNT = SENCOUNT + 1
 
 
@@ -308,7 +308,7 @@ ZKANARAZUarimasu2:
                             XYZ(SENCOUNT, 1) = mh.DxfData2(I, J * 2)
 
 
-                            XYZ(SENCOUNT, 2) = Math.Sqrt((imq - mh.DxfData2(I, J * 2 - 1)) ^ 2 + (imr - mh.DxfData2(I, J * 2)) ^ 2)
+                            XYZ(SENCOUNT, 2) = Math.Sqrt((ClickX - mh.DxfData2(I, J * 2 - 1)) ^ 2 + (ClickY - mh.DxfData2(I, J * 2)) ^ 2)
 
                             If SENCOUNT = 20 Then
                                 GoTo ZKANARAZUarimasu3
@@ -336,13 +336,13 @@ ZKANARAZUarimasu3:
 
             For I = 1 To SENCOUNT
                 If I = 1 Then
-                    imq = XYZ(I, 0)
-                    imr = XYZ(I, 1)
+                    ClickX = XYZ(I, 0)
+                    ClickY = XYZ(I, 1)
                     DSTANCE = XYZ(I, 2)
                 Else
                     If DSTANCE > XYZ(I, 2) Then
-                        imq = XYZ(I, 0)
-                        imr = XYZ(I, 1)
+                        ClickX = XYZ(I, 0)
+                        ClickY = XYZ(I, 1)
                         DSTANCE = XYZ(I, 2)
                     End If
                 End If
@@ -389,8 +389,8 @@ ippanZ:
                     If mh.Kaisu = 1 Then
                         ' On floor 1 only rows of the listed types on the same floor match. Types
                         ' 4, 41 and 6 are added only when 床小屋裏床剛性入力時柱壁表示 is on.
-                        If imq - mh.Gosa <= mh.CadData(I, J * 2 - 1) And mh.CadData(I, J * 2 - 1) <= imq + mh.Gosa _
-                            And imr - mh.Gosa <= mh.CadData(I, J * 2) And mh.CadData(I, J * 2) <= imr + mh.Gosa _
+                        If ClickX - mh.Gosa <= mh.CadData(I, J * 2 - 1) And mh.CadData(I, J * 2 - 1) <= ClickX + mh.Gosa _
+                            And ClickY - mh.Gosa <= mh.CadData(I, J * 2) And mh.CadData(I, J * 2) <= ClickY + mh.Gosa _
                             And (mh.CadData(I, 0) = 1 Or mh.CadData(I, 0) = 2 _
                             Or mh.CadData(I, 0) = 21 Or mh.CadData(I, 0) = 5 Or mh.CadData(I, 0) = 51 Or mh.CadData(I, 0) = 500) _
                             And mh.CadData(I, 8) = mh.Kaisu Then
@@ -402,14 +402,14 @@ ippanZ:
                             XYZ(SENCOUNT, 1) = mh.CadData(I, J * 2)
 
 
-                            XYZ(SENCOUNT, 2) = Math.Sqrt((imq - mh.CadData(I, J * 2 - 1)) ^ 2 + (imr - mh.CadData(I, J * 2)) ^ 2)
+                            XYZ(SENCOUNT, 2) = Math.Sqrt((ClickX - mh.CadData(I, J * 2 - 1)) ^ 2 + (ClickY - mh.CadData(I, J * 2)) ^ 2)
 
                             If SENCOUNT = 20 Then
                                 GoTo ZKANARAZU
                             End If
 
-                        ElseIf 床小屋裏床剛性入力時柱壁表示ToolStripMenuItem.Checked = True And (imq - mh.Gosa <= mh.CadData(I, J * 2 - 1) And mh.CadData(I, J * 2 - 1) <= imq + mh.Gosa _
-                            And imr - mh.Gosa <= mh.CadData(I, J * 2) And mh.CadData(I, J * 2) <= imr + mh.Gosa _
+                        ElseIf 床小屋裏床剛性入力時柱壁表示ToolStripMenuItem.Checked = True And (ClickX - mh.Gosa <= mh.CadData(I, J * 2 - 1) And mh.CadData(I, J * 2 - 1) <= ClickX + mh.Gosa _
+                            And ClickY - mh.Gosa <= mh.CadData(I, J * 2) And mh.CadData(I, J * 2) <= ClickY + mh.Gosa _
                             And (mh.CadData(I, 0) = 4 Or mh.CadData(I, 0) = 41 Or mh.CadData(I, 0) = 6) _
                             And mh.CadData(I, 8) = mh.Kaisu) Then
 
@@ -420,7 +420,7 @@ ippanZ:
                             XYZ(SENCOUNT, 1) = mh.CadData(I, J * 2)
 
 
-                            XYZ(SENCOUNT, 2) = Math.Sqrt((imq - mh.CadData(I, J * 2 - 1)) ^ 2 + (imr - mh.CadData(I, J * 2)) ^ 2)
+                            XYZ(SENCOUNT, 2) = Math.Sqrt((ClickX - mh.CadData(I, J * 2 - 1)) ^ 2 + (ClickY - mh.CadData(I, J * 2)) ^ 2)
 
                             If SENCOUNT = 20 Then
                                 GoTo ZKANARAZU
@@ -430,8 +430,8 @@ ippanZ:
                     ElseIf mh.Kaisu = 2 Or mh.Kaisu = 3 Then
                         ' On floors 2 and 3 these types also match rows from the floor below.
                         ' Types 4, 41 and 6 still need the same floor.
-                        If imq - mh.Gosa <= mh.CadData(I, J * 2 - 1) And mh.CadData(I, J * 2 - 1) <= imq + mh.Gosa _
-                            And imr - mh.Gosa <= mh.CadData(I, J * 2) And mh.CadData(I, J * 2) <= imr + mh.Gosa _
+                        If ClickX - mh.Gosa <= mh.CadData(I, J * 2 - 1) And mh.CadData(I, J * 2 - 1) <= ClickX + mh.Gosa _
+                            And ClickY - mh.Gosa <= mh.CadData(I, J * 2) And mh.CadData(I, J * 2) <= ClickY + mh.Gosa _
                             And (mh.CadData(I, 0) = 1 Or mh.CadData(I, 0) = 2 _
                             Or mh.CadData(I, 0) = 21 Or mh.CadData(I, 0) = 5 Or mh.CadData(I, 0) = 51 Or mh.CadData(I, 0) = 500) _
                             And (mh.CadData(I, 8) = mh.Kaisu Or mh.CadData(I, 8) = mh.Kaisu - 1) Then
@@ -443,14 +443,14 @@ ippanZ:
                             XYZ(SENCOUNT, 1) = mh.CadData(I, J * 2)
 
 
-                            XYZ(SENCOUNT, 2) = Math.Sqrt((imq - mh.CadData(I, J * 2 - 1)) ^ 2 + (imr - mh.CadData(I, J * 2)) ^ 2)
+                            XYZ(SENCOUNT, 2) = Math.Sqrt((ClickX - mh.CadData(I, J * 2 - 1)) ^ 2 + (ClickY - mh.CadData(I, J * 2)) ^ 2)
 
                             If SENCOUNT = 20 Then
                                 GoTo ZKANARAZU
                             End If
-                        ElseIf 床小屋裏床剛性入力時柱壁表示ToolStripMenuItem.Checked = True And (imq - mh.Gosa <= mh.CadData(I, J * 2 - 1) _
-                            And mh.CadData(I, J * 2 - 1) <= imq + mh.Gosa _
-                            And imr - mh.Gosa <= mh.CadData(I, J * 2) And mh.CadData(I, J * 2) <= imr + mh.Gosa _
+                        ElseIf 床小屋裏床剛性入力時柱壁表示ToolStripMenuItem.Checked = True And (ClickX - mh.Gosa <= mh.CadData(I, J * 2 - 1) _
+                            And mh.CadData(I, J * 2 - 1) <= ClickX + mh.Gosa _
+                            And ClickY - mh.Gosa <= mh.CadData(I, J * 2) And mh.CadData(I, J * 2) <= ClickY + mh.Gosa _
                             And (mh.CadData(I, 0) = 4 Or mh.CadData(I, 0) = 41 Or mh.CadData(I, 0) = 6) _
                             And (mh.CadData(I, 8) = mh.Kaisu)) Then
                             SENCOUNT = SENCOUNT + 1
@@ -460,7 +460,7 @@ ippanZ:
                             XYZ(SENCOUNT, 1) = mh.CadData(I, J * 2)
 
 
-                            XYZ(SENCOUNT, 2) = Math.Sqrt((imq - mh.CadData(I, J * 2 - 1)) ^ 2 + (imr - mh.CadData(I, J * 2)) ^ 2)
+                            XYZ(SENCOUNT, 2) = Math.Sqrt((ClickX - mh.CadData(I, J * 2 - 1)) ^ 2 + (ClickY - mh.CadData(I, J * 2)) ^ 2)
 
                             If SENCOUNT = 20 Then
                                 GoTo ZKANARAZU
@@ -472,8 +472,8 @@ ippanZ:
 
                 ElseIf mh.WorkSentakuSyile = 2 Then
 
-                    If imq - mh.Gosa <= mh.CadData(I, J * 2 - 1) And mh.CadData(I, J * 2 - 1) <= imq + mh.Gosa _
-                           And imr - mh.Gosa <= mh.CadData(I, J * 2) And mh.CadData(I, J * 2) <= imr + mh.Gosa Then
+                    If ClickX - mh.Gosa <= mh.CadData(I, J * 2 - 1) And mh.CadData(I, J * 2 - 1) <= ClickX + mh.Gosa _
+                           And ClickY - mh.Gosa <= mh.CadData(I, J * 2) And mh.CadData(I, J * 2) <= ClickY + mh.Gosa Then
                         SENCOUNT = SENCOUNT + 1
 
 
@@ -481,7 +481,7 @@ ippanZ:
                         XYZ(SENCOUNT, 1) = mh.CadData(I, J * 2)
 
 
-                        XYZ(SENCOUNT, 2) = Math.Sqrt((imq - mh.CadData(I, J * 2 - 1)) ^ 2 + (imr - mh.CadData(I, J * 2)) ^ 2)
+                        XYZ(SENCOUNT, 2) = Math.Sqrt((ClickX - mh.CadData(I, J * 2 - 1)) ^ 2 + (ClickY - mh.CadData(I, J * 2)) ^ 2)
 
                         If SENCOUNT = 20 Then
                             GoTo ZKANARAZU
@@ -496,8 +496,8 @@ ippanZ:
                         ' When 床小屋裏床剛性入力時柱壁表示 is off and Kaisu is 1, types 1, 2, 5 and 500 on
                         ' floors 1 and 2 match. In every other case, any type on the current floor
                         ' matches.
-                        If imq - mh.Gosa <= mh.CadData(I, J * 2 - 1) And mh.CadData(I, J * 2 - 1) <= imq + mh.Gosa _
-                            And imr - mh.Gosa <= mh.CadData(I, J * 2) And mh.CadData(I, J * 2) <= imr + mh.Gosa _
+                        If ClickX - mh.Gosa <= mh.CadData(I, J * 2 - 1) And mh.CadData(I, J * 2 - 1) <= ClickX + mh.Gosa _
+                            And ClickY - mh.Gosa <= mh.CadData(I, J * 2) And mh.CadData(I, J * 2) <= ClickY + mh.Gosa _
                             And (mh.CadData(I, 0) = 1 Or mh.CadData(I, 0) = 2 Or mh.CadData(I, 0) = 5 _
                             Or mh.CadData(I, 0) = 500) _
                             And (mh.CadData(I, 8) = 1 Or mh.CadData(I, 8) = 2) Then
@@ -509,7 +509,7 @@ ippanZ:
                             XYZ(SENCOUNT, 1) = mh.CadData(I, J * 2)
 
 
-                            XYZ(SENCOUNT, 2) = Math.Sqrt((imq - mh.CadData(I, J * 2 - 1)) ^ 2 + (imr - mh.CadData(I, J * 2)) ^ 2)
+                            XYZ(SENCOUNT, 2) = Math.Sqrt((ClickX - mh.CadData(I, J * 2 - 1)) ^ 2 + (ClickY - mh.CadData(I, J * 2)) ^ 2)
 
                             If SENCOUNT = 20 Then
                                 GoTo ZKANARAZU
@@ -519,8 +519,8 @@ ippanZ:
 
                     Else
 
-                        If imq - mh.Gosa <= mh.CadData(I, J * 2 - 1) And mh.CadData(I, J * 2 - 1) <= imq + mh.Gosa _
-                            And imr - mh.Gosa <= mh.CadData(I, J * 2) And mh.CadData(I, J * 2) <= imr + mh.Gosa _
+                        If ClickX - mh.Gosa <= mh.CadData(I, J * 2 - 1) And mh.CadData(I, J * 2 - 1) <= ClickX + mh.Gosa _
+                            And ClickY - mh.Gosa <= mh.CadData(I, J * 2) And mh.CadData(I, J * 2) <= ClickY + mh.Gosa _
                             And mh.CadData(I, 8) = mh.Kaisu Then
                             SENCOUNT = SENCOUNT + 1
 
@@ -529,7 +529,7 @@ ippanZ:
                             XYZ(SENCOUNT, 1) = mh.CadData(I, J * 2)
 
 
-                            XYZ(SENCOUNT, 2) = Math.Sqrt((imq - mh.CadData(I, J * 2 - 1)) ^ 2 + (imr - mh.CadData(I, J * 2)) ^ 2)
+                            XYZ(SENCOUNT, 2) = Math.Sqrt((ClickX - mh.CadData(I, J * 2 - 1)) ^ 2 + (ClickY - mh.CadData(I, J * 2)) ^ 2)
 
                             If SENCOUNT = 20 Then
                                 GoTo ZKANARAZU
@@ -542,8 +542,8 @@ ippanZ:
 
                     'PICTURECADはスーパーバックの下がMemoryの方々へのバックデータ表示
                     If mh.Kaisu = 1 Then
-                        If imq - mh.Gosa <= mh.CadData(I, J * 2 - 1) And mh.CadData(I, J * 2 - 1) <= imq + mh.Gosa _
-                            And imr - mh.Gosa <= mh.CadData(I, J * 2) And mh.CadData(I, J * 2) <= imr + mh.Gosa _
+                        If ClickX - mh.Gosa <= mh.CadData(I, J * 2 - 1) And mh.CadData(I, J * 2 - 1) <= ClickX + mh.Gosa _
+                            And ClickY - mh.Gosa <= mh.CadData(I, J * 2) And mh.CadData(I, J * 2) <= ClickY + mh.Gosa _
                             And (mh.CadData(I, 0) = 1 Or mh.CadData(I, 0) = 2 Or mh.CadData(I, 0) = 21 _
                             Or mh.CadData(I, 0) = 5 Or mh.CadData(I, 0) = 51 Or mh.CadData(I, 0) = 500) _
                             And mh.CadData(I, 8) = mh.Kaisu Then
@@ -554,7 +554,7 @@ ippanZ:
                             XYZ(SENCOUNT, 1) = mh.CadData(I, J * 2)
 
 
-                            XYZ(SENCOUNT, 2) = Math.Sqrt((imq - mh.CadData(I, J * 2 - 1)) ^ 2 + (imr - mh.CadData(I, J * 2)) ^ 2)
+                            XYZ(SENCOUNT, 2) = Math.Sqrt((ClickX - mh.CadData(I, J * 2 - 1)) ^ 2 + (ClickY - mh.CadData(I, J * 2)) ^ 2)
 
                             If SENCOUNT = 20 Then
                                 GoTo ZKANARAZU
@@ -564,8 +564,8 @@ ippanZ:
                     ElseIf mh.Kaisu = 2 Or mh.Kaisu = 3 Then
                         ' Types 2, 21, 5, 51 and 500 may come from this floor or the one below.
                         ' Type 1 must be on this floor, and type 10 only from the floor below.
-                        If imq - mh.Gosa <= mh.CadData(I, J * 2 - 1) And mh.CadData(I, J * 2 - 1) <= imq + mh.Gosa _
-                            And imr - mh.Gosa <= mh.CadData(I, J * 2) And mh.CadData(I, J * 2) <= imr + mh.Gosa _
+                        If ClickX - mh.Gosa <= mh.CadData(I, J * 2 - 1) And mh.CadData(I, J * 2 - 1) <= ClickX + mh.Gosa _
+                            And ClickY - mh.Gosa <= mh.CadData(I, J * 2) And mh.CadData(I, J * 2) <= ClickY + mh.Gosa _
                             And (mh.CadData(I, 0) = 2 Or mh.CadData(I, 0) = 21 Or mh.CadData(I, 0) = 5 _
                             Or mh.CadData(I, 0) = 51 Or mh.CadData(I, 0) = 500) _
                             And (mh.CadData(I, 8) = mh.Kaisu Or mh.CadData(I, 8) = mh.Kaisu - 1) Then
@@ -577,14 +577,14 @@ ippanZ:
                             XYZ(SENCOUNT, 1) = mh.CadData(I, J * 2)
 
 
-                            XYZ(SENCOUNT, 2) = Math.Sqrt((imq - mh.CadData(I, J * 2 - 1)) ^ 2 + (imr - mh.CadData(I, J * 2)) ^ 2)
+                            XYZ(SENCOUNT, 2) = Math.Sqrt((ClickX - mh.CadData(I, J * 2 - 1)) ^ 2 + (ClickY - mh.CadData(I, J * 2)) ^ 2)
 
                             If SENCOUNT = 20 Then
                                 GoTo ZKANARAZU
                             End If
 
-                        ElseIf imq - mh.Gosa <= mh.CadData(I, J * 2 - 1) And mh.CadData(I, J * 2 - 1) <= imq + mh.Gosa _
-                            And imr - mh.Gosa <= mh.CadData(I, J * 2) And mh.CadData(I, J * 2) <= imr + mh.Gosa _
+                        ElseIf ClickX - mh.Gosa <= mh.CadData(I, J * 2 - 1) And mh.CadData(I, J * 2 - 1) <= ClickX + mh.Gosa _
+                            And ClickY - mh.Gosa <= mh.CadData(I, J * 2) And mh.CadData(I, J * 2) <= ClickY + mh.Gosa _
                             And (mh.CadData(I, 0) = 1) _
                             And mh.CadData(I, 8) = mh.Kaisu Then
 
@@ -595,14 +595,14 @@ ippanZ:
                             XYZ(SENCOUNT, 1) = mh.CadData(I, J * 2)
 
 
-                            XYZ(SENCOUNT, 2) = Math.Sqrt((imq - mh.CadData(I, J * 2 - 1)) ^ 2 + (imr - mh.CadData(I, J * 2)) ^ 2)
+                            XYZ(SENCOUNT, 2) = Math.Sqrt((ClickX - mh.CadData(I, J * 2 - 1)) ^ 2 + (ClickY - mh.CadData(I, J * 2)) ^ 2)
 
                             If SENCOUNT = 20 Then
                                 GoTo ZKANARAZU
                             End If
 
-                        ElseIf imq - mh.Gosa <= mh.CadData(I, J * 2 - 1) And mh.CadData(I, J * 2 - 1) <= imq + mh.Gosa _
-                            And imr - mh.Gosa <= mh.CadData(I, J * 2) And mh.CadData(I, J * 2) <= imr + mh.Gosa _
+                        ElseIf ClickX - mh.Gosa <= mh.CadData(I, J * 2 - 1) And mh.CadData(I, J * 2 - 1) <= ClickX + mh.Gosa _
+                            And ClickY - mh.Gosa <= mh.CadData(I, J * 2) And mh.CadData(I, J * 2) <= ClickY + mh.Gosa _
                             And (mh.CadData(I, 0) = 10) _
                             And mh.CadData(I, 8) = mh.Kaisu - 1 Then
                             SENCOUNT = SENCOUNT + 1
@@ -612,7 +612,7 @@ ippanZ:
                             XYZ(SENCOUNT, 1) = mh.CadData(I, J * 2)
 
 
-                            XYZ(SENCOUNT, 2) = Math.Sqrt((imq - mh.CadData(I, J * 2 - 1)) ^ 2 + (imr - mh.CadData(I, J * 2)) ^ 2)
+                            XYZ(SENCOUNT, 2) = Math.Sqrt((ClickX - mh.CadData(I, J * 2 - 1)) ^ 2 + (ClickY - mh.CadData(I, J * 2)) ^ 2)
 
                             If SENCOUNT = 20 Then
                                 GoTo ZKANARAZU
@@ -633,8 +633,8 @@ ippanZ:
                             XYBACK = 3
                         End If
 
-                        If imq - mh.Gosa <= mh.CadData(I, J * 2 - 1) And mh.CadData(I, J * 2 - 1) <= imq + mh.Gosa _
-                            And imr - mh.Gosa <= mh.CadData(I, J * 2) And mh.CadData(I, J * 2) <= imr + mh.Gosa _
+                        If ClickX - mh.Gosa <= mh.CadData(I, J * 2 - 1) And mh.CadData(I, J * 2 - 1) <= ClickX + mh.Gosa _
+                            And ClickY - mh.Gosa <= mh.CadData(I, J * 2) And mh.CadData(I, J * 2) <= ClickY + mh.Gosa _
                             And (mh.CadData(I, 0) = 2 Or mh.CadData(I, 0) = 21 Or mh.CadData(I, 0) = 5 _
                             Or mh.CadData(I, 0) = 51 Or mh.CadData(I, 0) = 500 Or mh.CadData(I, 0) = 10) _
                             And mh.CadData(I, 8) = XYBACK Then
@@ -646,14 +646,14 @@ ippanZ:
                             XYZ(SENCOUNT, 1) = mh.CadData(I, J * 2)
 
 
-                            XYZ(SENCOUNT, 2) = Math.Sqrt((imq - mh.CadData(I, J * 2 - 1)) ^ 2 + (imr - mh.CadData(I, J * 2)) ^ 2)
+                            XYZ(SENCOUNT, 2) = Math.Sqrt((ClickX - mh.CadData(I, J * 2 - 1)) ^ 2 + (ClickY - mh.CadData(I, J * 2)) ^ 2)
 
                             If SENCOUNT = 20 Then
                                 GoTo ZKANARAZU
                             End If
 
-                        ElseIf imq - mh.Gosa <= mh.CadData(I, J * 2 - 1) And mh.CadData(I, J * 2 - 1) <= imq + mh.Gosa _
-                            And imr - mh.Gosa <= mh.CadData(I, J * 2) And mh.CadData(I, J * 2) <= imr + mh.Gosa _
+                        ElseIf ClickX - mh.Gosa <= mh.CadData(I, J * 2 - 1) And mh.CadData(I, J * 2 - 1) <= ClickX + mh.Gosa _
+                            And ClickY - mh.Gosa <= mh.CadData(I, J * 2) And mh.CadData(I, J * 2) <= ClickY + mh.Gosa _
                             And (mh.CadData(I, 0) = 1) _
                             And mh.CadData(I, 8) = 4 Then
 
@@ -664,7 +664,7 @@ ippanZ:
                             XYZ(SENCOUNT, 1) = mh.CadData(I, J * 2)
 
 
-                            XYZ(SENCOUNT, 2) = Math.Sqrt((imq - mh.CadData(I, J * 2 - 1)) ^ 2 + (imr - mh.CadData(I, J * 2)) ^ 2)
+                            XYZ(SENCOUNT, 2) = Math.Sqrt((ClickX - mh.CadData(I, J * 2 - 1)) ^ 2 + (ClickY - mh.CadData(I, J * 2)) ^ 2)
 
                             If SENCOUNT = 20 Then
                                 GoTo ZKANARAZU
@@ -676,8 +676,8 @@ ippanZ:
 
                 ElseIf mh.WorkSentakuSyile = 20 Then
 
-                    If imq - mh.Gosa <= mh.CadData(I, J * 2 - 1) And mh.CadData(I, J * 2 - 1) <= imq + mh.Gosa _
-                        And imr - mh.Gosa <= mh.CadData(I, J * 2) And mh.CadData(I, J * 2) <= imr + mh.Gosa _
+                    If ClickX - mh.Gosa <= mh.CadData(I, J * 2 - 1) And mh.CadData(I, J * 2 - 1) <= ClickX + mh.Gosa _
+                        And ClickY - mh.Gosa <= mh.CadData(I, J * 2) And mh.CadData(I, J * 2) <= ClickY + mh.Gosa _
                         And (mh.CadData(I, 0) = 4 Or mh.CadData(I, 0) = 41 _
                         Or mh.CadData(I, 0) = 6) _
                         And mh.CadData(I, 8) = mh.Kaisu Then
@@ -689,7 +689,7 @@ ippanZ:
                         XYZ(SENCOUNT, 1) = mh.CadData(I, J * 2)
 
 
-                        XYZ(SENCOUNT, 2) = Math.Sqrt((imq - mh.CadData(I, J * 2 - 1)) ^ 2 + (imr - mh.CadData(I, J * 2)) ^ 2)
+                        XYZ(SENCOUNT, 2) = Math.Sqrt((ClickX - mh.CadData(I, J * 2 - 1)) ^ 2 + (ClickY - mh.CadData(I, J * 2)) ^ 2)
 
                         If SENCOUNT = 20 Then
                             GoTo ZKANARAZU
@@ -699,8 +699,8 @@ ippanZ:
 
                     ' Types 4, 41 and 6 do not overlap with this list, so one endpoint cannot be
                     ' added by both tests.
-                    If imq - mh.Gosa <= mh.CadData(I, J * 2 - 1) And mh.CadData(I, J * 2 - 1) <= imq + mh.Gosa _
-                        And imr - mh.Gosa <= mh.CadData(I, J * 2) And mh.CadData(I, J * 2) <= imr + mh.Gosa _
+                    If ClickX - mh.Gosa <= mh.CadData(I, J * 2 - 1) And mh.CadData(I, J * 2 - 1) <= ClickX + mh.Gosa _
+                        And ClickY - mh.Gosa <= mh.CadData(I, J * 2) And mh.CadData(I, J * 2) <= ClickY + mh.Gosa _
                         And (mh.CadData(I, 0) = 2 Or mh.CadData(I, 0) = 21 _
                         Or mh.CadData(I, 0) = 5 Or mh.CadData(I, 0) = 51 Or mh.CadData(I, 0) = 500) _
                         And mh.CadData(I, 8) = mh.Kaisu Then
@@ -711,7 +711,7 @@ ippanZ:
                         XYZ(SENCOUNT, 1) = mh.CadData(I, J * 2)
 
 
-                        XYZ(SENCOUNT, 2) = Math.Sqrt((imq - mh.CadData(I, J * 2 - 1)) ^ 2 + (imr - mh.CadData(I, J * 2)) ^ 2)
+                        XYZ(SENCOUNT, 2) = Math.Sqrt((ClickX - mh.CadData(I, J * 2 - 1)) ^ 2 + (ClickY - mh.CadData(I, J * 2)) ^ 2)
 
                         If SENCOUNT = 20 Then
                             GoTo ZKANARAZU
@@ -720,8 +720,8 @@ ippanZ:
 
                 Else
 
-                    If imq - mh.Gosa <= mh.CadData(I, J * 2 - 1) And mh.CadData(I, J * 2 - 1) <= imq + mh.Gosa _
-                            And imr - mh.Gosa <= mh.CadData(I, J * 2) And mh.CadData(I, J * 2) <= imr + mh.Gosa _
+                    If ClickX - mh.Gosa <= mh.CadData(I, J * 2 - 1) And mh.CadData(I, J * 2 - 1) <= ClickX + mh.Gosa _
+                            And ClickY - mh.Gosa <= mh.CadData(I, J * 2) And mh.CadData(I, J * 2) <= ClickY + mh.Gosa _
                             And mh.CadData(I, 8) = mh.Kaisu Then
                         SENCOUNT = SENCOUNT + 1
 
@@ -730,7 +730,7 @@ ippanZ:
                         XYZ(SENCOUNT, 1) = mh.CadData(I, J * 2)
 
 
-                        XYZ(SENCOUNT, 2) = Math.Sqrt((imq - mh.CadData(I, J * 2 - 1)) ^ 2 + (imr - mh.CadData(I, J * 2)) ^ 2)
+                        XYZ(SENCOUNT, 2) = Math.Sqrt((ClickX - mh.CadData(I, J * 2 - 1)) ^ 2 + (ClickY - mh.CadData(I, J * 2)) ^ 2)
 
                         If SENCOUNT = 20 Then
                             GoTo ZKANARAZU
@@ -750,8 +750,8 @@ LINEEND:
             ' which is read from row 1.
             If mh.MensekiCount Then
                 For I = 0 To mh.MensekiCount - 1
-                    If imq - mh.Gosa <= mh.MensekiData(I, 1) And mh.MensekiData(I, 1) <= imq + mh.Gosa _
-                             And imr - mh.Gosa <= mh.MensekiData(I, 2) And mh.MensekiData(I, 2) <= imr + mh.Gosa _
+                    If ClickX - mh.Gosa <= mh.MensekiData(I, 1) And mh.MensekiData(I, 1) <= ClickX + mh.Gosa _
+                             And ClickY - mh.Gosa <= mh.MensekiData(I, 2) And mh.MensekiData(I, 2) <= ClickY + mh.Gosa _
                              And mh.MensekiData(I, 0) = mh.Kaisu Then
 
                         SENCOUNT = SENCOUNT + 1
@@ -761,7 +761,7 @@ LINEEND:
                         XYZ(SENCOUNT, 1) = mh.MensekiData(I, 2)
 
 
-                        XYZ(SENCOUNT, 2) = Math.Sqrt((imq - mh.MensekiData(I, 1)) ^ 2 + (imr - mh.MensekiData(I, 2)) ^ 2)
+                        XYZ(SENCOUNT, 2) = Math.Sqrt((ClickX - mh.MensekiData(I, 1)) ^ 2 + (ClickY - mh.MensekiData(I, 2)) ^ 2)
 
                         If SENCOUNT = 20 Then
                             GoTo ZKANARAZU
@@ -776,8 +776,8 @@ LINEEND:
             ' 2) is in range, the end point (columns 4 and 5) is not checked.
             For I = 0 To mh.KabetyoCount - 1
 
-                If imq - mh.Gosa <= mh.KabetyoData(I, 1) And mh.KabetyoData(I, 1) <= imq + mh.Gosa _
-                     And imr - mh.Gosa <= mh.KabetyoData(I, 2) And mh.KabetyoData(I, 2) <= imr + mh.Gosa _
+                If ClickX - mh.Gosa <= mh.KabetyoData(I, 1) And mh.KabetyoData(I, 1) <= ClickX + mh.Gosa _
+                     And ClickY - mh.Gosa <= mh.KabetyoData(I, 2) And mh.KabetyoData(I, 2) <= ClickY + mh.Gosa _
                      And mh.KabetyoData(I, 0) = mh.Kaisu Then
 
                     SENCOUNT = SENCOUNT + 1
@@ -787,13 +787,13 @@ LINEEND:
                     XYZ(SENCOUNT, 1) = mh.KabetyoData(I, 2)
 
 
-                    XYZ(SENCOUNT, 2) = Math.Sqrt((imq - mh.KabetyoData(I, 1)) ^ 2 + (imr - mh.KabetyoData(I, 2)) ^ 2)
+                    XYZ(SENCOUNT, 2) = Math.Sqrt((ClickX - mh.KabetyoData(I, 1)) ^ 2 + (ClickY - mh.KabetyoData(I, 2)) ^ 2)
 
                     If SENCOUNT = 20 Then
                         GoTo ZKANARAZU
                     End If
-                ElseIf imq - mh.Gosa <= mh.KabetyoData(I, 4) And mh.KabetyoData(I, 4) <= imq + mh.Gosa _
-                    And imr - mh.Gosa <= mh.KabetyoData(I, 5) And mh.KabetyoData(I, 5) <= imr + mh.Gosa _
+                ElseIf ClickX - mh.Gosa <= mh.KabetyoData(I, 4) And mh.KabetyoData(I, 4) <= ClickX + mh.Gosa _
+                    And ClickY - mh.Gosa <= mh.KabetyoData(I, 5) And mh.KabetyoData(I, 5) <= ClickY + mh.Gosa _
                     And mh.KabetyoData(I, 0) = mh.Kaisu Then
                     SENCOUNT = SENCOUNT + 1
 
@@ -802,7 +802,7 @@ LINEEND:
                     XYZ(SENCOUNT, 1) = mh.KabetyoData(I, 5)
 
 
-                    XYZ(SENCOUNT, 2) = Math.Sqrt((imq - mh.KabetyoData(I, 4)) ^ 2 + (imr - mh.KabetyoData(I, 5)) ^ 2)
+                    XYZ(SENCOUNT, 2) = Math.Sqrt((ClickX - mh.KabetyoData(I, 4)) ^ 2 + (ClickY - mh.KabetyoData(I, 5)) ^ 2)
 
                     If SENCOUNT = 20 Then
                         GoTo ZKANARAZU
@@ -818,8 +818,8 @@ LINEEND:
             ' one-endpoint-per-row rule.
             For I = 0 To mh.BunkatuCount - 1
 
-                If imq - mh.Gosa <= mh.BunkatuData(I, 1) And mh.BunkatuData(I, 1) <= imq + mh.Gosa _
-                     And imr - mh.Gosa <= mh.BunkatuData(I, 2) And mh.BunkatuData(I, 2) <= imr + mh.Gosa _
+                If ClickX - mh.Gosa <= mh.BunkatuData(I, 1) And mh.BunkatuData(I, 1) <= ClickX + mh.Gosa _
+                     And ClickY - mh.Gosa <= mh.BunkatuData(I, 2) And mh.BunkatuData(I, 2) <= ClickY + mh.Gosa _
                      And mh.BunkatuData(I, 0) = mh.Kaisu Then
 
                     SENCOUNT = SENCOUNT + 1
@@ -829,13 +829,13 @@ LINEEND:
                     XYZ(SENCOUNT, 1) = mh.BunkatuData(I, 2)
 
 
-                    XYZ(SENCOUNT, 2) = Math.Sqrt((imq - mh.BunkatuData(I, 1)) ^ 2 + (imr - mh.BunkatuData(I, 2)) ^ 2)
+                    XYZ(SENCOUNT, 2) = Math.Sqrt((ClickX - mh.BunkatuData(I, 1)) ^ 2 + (ClickY - mh.BunkatuData(I, 2)) ^ 2)
 
                     If SENCOUNT = 20 Then
                         GoTo ZKANARAZU
                     End If
-                ElseIf imq - mh.Gosa <= mh.BunkatuData(I, 3) And mh.BunkatuData(I, 3) <= imq + mh.Gosa _
-                    And imr - mh.Gosa <= mh.BunkatuData(I, 4) And mh.BunkatuData(I, 4) <= imr + mh.Gosa _
+                ElseIf ClickX - mh.Gosa <= mh.BunkatuData(I, 3) And mh.BunkatuData(I, 3) <= ClickX + mh.Gosa _
+                    And ClickY - mh.Gosa <= mh.BunkatuData(I, 4) And mh.BunkatuData(I, 4) <= ClickY + mh.Gosa _
                     And mh.BunkatuData(I, 0) = mh.Kaisu Then
                     SENCOUNT = SENCOUNT + 1
 
@@ -844,7 +844,7 @@ LINEEND:
                     XYZ(SENCOUNT, 1) = mh.BunkatuData(I, 4)
 
 
-                    XYZ(SENCOUNT, 2) = Math.Sqrt((imq - mh.BunkatuData(I, 3)) ^ 2 + (imr - mh.BunkatuData(I, 4)) ^ 2)
+                    XYZ(SENCOUNT, 2) = Math.Sqrt((ClickX - mh.BunkatuData(I, 3)) ^ 2 + (ClickY - mh.BunkatuData(I, 4)) ^ 2)
 
                     If SENCOUNT = 20 Then
                         GoTo ZKANARAZU
@@ -863,13 +863,13 @@ LINEEND:
 ZKANARAZU:
         For I = 1 To SENCOUNT
             If I = 1 Then
-                imq = XYZ(I, 0)
-                imr = XYZ(I, 1)
+                ClickX = XYZ(I, 0)
+                ClickY = XYZ(I, 1)
                 DSTANCE = XYZ(I, 2)
             Else
                 If DSTANCE > XYZ(I, 2) Then
-                    imq = XYZ(I, 0)
-                    imr = XYZ(I, 1)
+                    ClickX = XYZ(I, 0)
+                    ClickY = XYZ(I, 1)
                     DSTANCE = XYZ(I, 2)
                 End If
             End If
@@ -878,7 +878,7 @@ ZKANARAZU:
         inq = True
 
 ZKANARAZU2:
-        ' By this point imq and imr may already hold a snapped point, so imz is searched around
+        ' By this point ClickX and ClickY may already hold a snapped point, so imz is searched around
         ' that point. New distances are measured from it and appended after the earlier
         ' candidates.
         If ina <> 0 Then
@@ -890,8 +890,8 @@ ZKANARAZU2:
 
                         '2013/04/09
                         If mh.Kaisu = 1 Then
-                            If imq - mh.Gosa <= imz(I, J * 2 - 1) And imz(I, J * 2 - 1) <= imq + mh.Gosa _
-                                And imr - mh.Gosa <= imz(I, J * 2) And imz(I, J * 2) <= imr + mh.Gosa _
+                            If ClickX - mh.Gosa <= imz(I, J * 2 - 1) And imz(I, J * 2 - 1) <= ClickX + mh.Gosa _
+                                And ClickY - mh.Gosa <= imz(I, J * 2) And imz(I, J * 2) <= ClickY + mh.Gosa _
                                 And (imz(I, 0) = 1 Or imz(I, 0) = 2 Or imz(I, 0) = 21 _
                                 Or imz(I, 0) = 5 Or imz(I, 0) = 51 Or imz(I, 0) = 500) _
                                 And imz(I, 8) = mh.Kaisu Then
@@ -902,7 +902,7 @@ ZKANARAZU2:
                                 XYZ(SENCOUNT, 1) = imz(I, J * 2)
 
 
-                                XYZ(SENCOUNT, 2) = Math.Sqrt((imq - imz(I, J * 2 - 1)) ^ 2 + (imr - imz(I, J * 2)) ^ 2)
+                                XYZ(SENCOUNT, 2) = Math.Sqrt((ClickX - imz(I, J * 2 - 1)) ^ 2 + (ClickY - imz(I, J * 2)) ^ 2)
 
                                 If SENCOUNT = 20 Then
                                     GoTo ZKANARAZU3
@@ -910,8 +910,8 @@ ZKANARAZU2:
                             End If
 
                         ElseIf mh.Kaisu = 2 Or mh.Kaisu = 3 Then
-                            If imq - mh.Gosa <= imz(I, J * 2 - 1) And imz(I, J * 2 - 1) <= imq + mh.Gosa _
-                                And imr - mh.Gosa <= imz(I, J * 2) And imz(I, J * 2) <= imr + mh.Gosa _
+                            If ClickX - mh.Gosa <= imz(I, J * 2 - 1) And imz(I, J * 2 - 1) <= ClickX + mh.Gosa _
+                                And ClickY - mh.Gosa <= imz(I, J * 2) And imz(I, J * 2) <= ClickY + mh.Gosa _
                                 And (imz(I, 0) = 1 Or imz(I, 0) = 2 Or imz(I, 0) = 21 Or imz(I, 0) = 5 _
                                 Or imz(I, 0) = 51 Or imz(I, 0) = 500) _
                                 And (imz(I, 8) = mh.Kaisu Or imz(I, 8) = mh.Kaisu - 1) Then
@@ -923,7 +923,7 @@ ZKANARAZU2:
                                 XYZ(SENCOUNT, 1) = imz(I, J * 2)
 
 
-                                XYZ(SENCOUNT, 2) = Math.Sqrt((imq - imz(I, J * 2 - 1)) ^ 2 + (imr - imz(I, J * 2)) ^ 2)
+                                XYZ(SENCOUNT, 2) = Math.Sqrt((ClickX - imz(I, J * 2 - 1)) ^ 2 + (ClickY - imz(I, J * 2)) ^ 2)
 
                                 If SENCOUNT = 20 Then
                                     GoTo ZKANARAZU3
@@ -932,8 +932,8 @@ ZKANARAZU2:
                         End If   '  If mh.Kaisu = 1 Then
                     ElseIf mh.WorkSentakuSyile = 2 Then
 
-                        If imq - mh.Gosa <= imz(I, J * 2 - 1) And imz(I, J * 2 - 1) <= imq + mh.Gosa _
-                                And imr - mh.Gosa <= imz(I, J * 2) And imz(I, J * 2) <= imr + mh.Gosa Then
+                        If ClickX - mh.Gosa <= imz(I, J * 2 - 1) And imz(I, J * 2 - 1) <= ClickX + mh.Gosa _
+                                And ClickY - mh.Gosa <= imz(I, J * 2) And imz(I, J * 2) <= ClickY + mh.Gosa Then
                             SENCOUNT = SENCOUNT + 1
 
 
@@ -941,7 +941,7 @@ ZKANARAZU2:
                             XYZ(SENCOUNT, 1) = imz(I, J * 2)
 
 
-                            XYZ(SENCOUNT, 2) = Math.Sqrt((imq - imz(I, J * 2 - 1)) ^ 2 + (imr - imz(I, J * 2)) ^ 2)
+                            XYZ(SENCOUNT, 2) = Math.Sqrt((ClickX - imz(I, J * 2 - 1)) ^ 2 + (ClickY - imz(I, J * 2)) ^ 2)
 
                             If SENCOUNT = 20 Then
                                 GoTo ZKANARAZU3
@@ -950,8 +950,8 @@ ZKANARAZU2:
 
                     Else
 
-                        If imq - mh.Gosa <= imz(I, J * 2 - 1) And imz(I, J * 2 - 1) <= imq + mh.Gosa _
-                                    And imr - mh.Gosa <= imz(I, J * 2) And imz(I, J * 2) <= imr + mh.Gosa _
+                        If ClickX - mh.Gosa <= imz(I, J * 2 - 1) And imz(I, J * 2 - 1) <= ClickX + mh.Gosa _
+                                    And ClickY - mh.Gosa <= imz(I, J * 2) And imz(I, J * 2) <= ClickY + mh.Gosa _
                                     And imz(I, 8) = mh.Kaisu Then
                             SENCOUNT = SENCOUNT + 1
 
@@ -960,7 +960,7 @@ ZKANARAZU2:
                             XYZ(SENCOUNT, 1) = imz(I, J * 2)
 
 
-                            XYZ(SENCOUNT, 2) = Math.Sqrt((imq - imz(I, J * 2 - 1)) ^ 2 + (imr - imz(I, J * 2)) ^ 2)
+                            XYZ(SENCOUNT, 2) = Math.Sqrt((ClickX - imz(I, J * 2 - 1)) ^ 2 + (ClickY - imz(I, J * 2)) ^ 2)
 
                             If SENCOUNT = 20 Then
                                 GoTo ZKANARAZU3
@@ -984,13 +984,13 @@ ZKANARAZU3:
             ' must beat that distance like every other row. A previous exact hit leaves DSTANCE at
             ' 0, so row 1 is taken.
             If I = 1 And DSTANCE = 0 Then
-                imq = XYZ(I, 0)
-                imr = XYZ(I, 1)
+                ClickX = XYZ(I, 0)
+                ClickY = XYZ(I, 1)
                 DSTANCE = XYZ(I, 2)
             Else
                 If DSTANCE > XYZ(I, 2) Then
-                    imq = XYZ(I, 0)
-                    imr = XYZ(I, 1)
+                    ClickX = XYZ(I, 0)
+                    ClickY = XYZ(I, 1)
                     DSTANCE = XYZ(I, 2)
                 End If
             End If
@@ -1002,7 +1002,7 @@ hanashihana:
         Console.Beep()
         Exit Sub
 
-' A runtime error in any phase lands here. The sub then ends without a beep, and imq, imr and inq
+' A runtime error in any phase lands here. The sub then ends without a beep, and ClickX, ClickY and inq
 ' keep whatever was set before the error.
 ERRORR:
 

@@ -1,9 +1,9 @@
 Partial Public Class maincad
     Inherits Form
 
-    Private imq As Object
-    Private imr As Object
-    Private imu As Integer
+    Private ClickX As Object
+    Private ClickY As Object
+    Private CrossPointCount As Integer
     Private ina As Integer
     Private irw As Date
 
@@ -24,30 +24,30 @@ Partial Public Class maincad
         End If
     End Sub
     '選択点に最も近い交点の選択
-    Private Sub tid()
+    Private Sub SnapToNearestCrossPoint()
         Dim X, MinDistans As Object
         Dim nd(200, 2) As Object
         Dim n As Integer
             If mh.WorkSentakuSyile = 4 Then
-                til()
+                SnapToSinDataCrossing()
                 Exit Sub
             End If
             On Error GoTo err_
             X = 0
             MinDistans = 0
             ' With no crossings, the sub returns without a beep and the point is unchanged.
-            If imu = 0 Then Exit Sub
-            If imu > 4000 Then
-                imu = 4000
+            If CrossPointCount = 0 Then Exit Sub
+            If CrossPointCount > 4000 Then
+                CrossPointCount = 4000
             End If
-            For n = 1 To imu
+            For n = 1 To CrossPointCount
                 ' The tolerance is a square box of half-width Gosa around the picked point, not a
                 ' circle.
-                If imq - mh.Gosa <= imt(n, 0) And imt(n, 0) <= imq + mh.Gosa And imr - mh.Gosa <= imt(n, 1) And imt(n, 1) <= imr + mh.Gosa Then
+                If ClickX - mh.Gosa <= imt(n, 0) And imt(n, 0) <= ClickX + mh.Gosa And ClickY - mh.Gosa <= imt(n, 1) And imt(n, 1) <= ClickY + mh.Gosa Then
                     X = X + 1
                     nd(X, 0) = imt(n, 0)
                     nd(X, 1) = imt(n, 1)
-                    nd(X, 2) = Math.Sqrt((imq - imt(n, 0)) ^ 2 + (imr - imt(n, 1)) ^ 2)
+                    nd(X, 2) = Math.Sqrt((ClickX - imt(n, 0)) ^ 2 + (ClickY - imt(n, 1)) ^ 2)
                     ' Only the first 20 candidates in list order are compared, so a nearer one
                     ' further down the list is never seen.
                     If X = 20 Then GoTo go9
@@ -58,12 +58,12 @@ Partial Public Class maincad
 go9:
             For n = 1 To X
                 If n = 1 Then
-                    imq = nd(n, 0)
-                    imr = nd(n, 1)
+                    ClickX = nd(n, 0)
+                    ClickY = nd(n, 1)
                     MinDistans = nd(n, 2)
                 ElseIf MinDistans > nd(n, 2) Then
-                    imq = nd(n, 0)
-                    imr = nd(n, 1)
+                    ClickX = nd(n, 0)
+                    ClickY = nd(n, 1)
                     MinDistans = nd(n, 2)
                 End If
             Next n
@@ -76,7 +76,7 @@ err_:
         Exit Sub
     End Sub
     '交点計算
-    Private Sub tik()
+    Private Sub CollectCrossPoints()
         Dim adx, ady, bdx, bdy, ap, aq, bp, bq, dp, dq, bd, Gosa As Double
         Dim n, i As Integer
         Dim X1, Y1, X2, Y2, bx1, by1, bx2, by2, Xp, Yp As Double
@@ -92,7 +92,7 @@ err_:
         by2 = 0
         maXn = 0
             If mh.WorkSentakuSyile = 4 Then
-                tim()
+                FillSinDataListBoxes()
                 Exit Sub
             End If
             ' Clearing rows 0 to 4000 requires imt to have at least 4001 rows and 2 columns.
@@ -101,18 +101,18 @@ err_:
                     imt(n, i) = 0
                 Next i
             Next n
-            ' imu is reset before the branches below, so they also start from an empty list.
-            imu = 0
+            ' CrossPointCount is reset before the branches below, so they also start from an empty list.
+            CrossPointCount = 0
             If mh.WorkSentakuSyile = 11 And 床小屋裏床剛性入力時柱壁表示ToolStripMenuItem.Checked = False And mh.Kaisu = 1 Then
-                tin()
+                AddCadDataCrossPoints()
                 Exit Sub
             End If
             If バックデータ表示ToolStripMenuItem.Checked = True Then
-                tio()
+                AddDxfCrossPoints()
                 Exit Sub
             End If
             If 一般バックデータ表示ToolStripMenuItem.Checked = True Then
-                tio()
+                AddDxfCrossPoints()
                 Exit Sub
             End If
             Gosa = 0.000001
@@ -253,12 +253,12 @@ go15:
                                             End If
                                         End If
 go16:
-                                        imu = imu + 1
-                                        ' Stops before writing row 4001 and leaves imu at 4001;
-                                        ' tid clamps it back to 4000.
-                                        If imu > 4000 Then Exit Sub
-                                        imt(imu, 0) = Xp
-                                        imt(imu, 1) = Yp
+                                        CrossPointCount = CrossPointCount + 1
+                                        ' Stops before writing row 4001 and leaves CrossPointCount at 4001;
+                                        ' SnapToNearestCrossPoint clamps it back to 4000.
+                                        If CrossPointCount > 4000 Then Exit Sub
+                                        imt(CrossPointCount, 0) = Xp
+                                        imt(CrossPointCount, 1) = Yp
                                     End If
                                 End If
                             End If
@@ -269,18 +269,18 @@ go11:
             Next n
     End Sub
 
-    Private Sub til()
+    Private Sub SnapToSinDataCrossing()
         Dim nn, nn1 As Integer
         On Error GoTo err_
             ' Takes the first ListBox5 value within tolerance that has a ListBox6 value within
             ' tolerance, in list order rather than by distance. Val reads the leading number of
             ' each item.
             For nn = 0 To ListBox5.Items.Count - 1
-                If imq - mh.Gosa <= Val(ListBox5.Items(nn).ToString) And Val(ListBox5.Items(nn).ToString) <= imq + mh.Gosa Then
+                If ClickX - mh.Gosa <= Val(ListBox5.Items(nn).ToString) And Val(ListBox5.Items(nn).ToString) <= ClickX + mh.Gosa Then
                     For nn1 = 0 To ListBox6.Items.Count - 1
-                        If imr - mh.Gosa <= Val(ListBox6.Items(nn1).ToString) And Val(ListBox6.Items(nn1).ToString) <= imr + mh.Gosa Then
-                            imq = Val(ListBox5.Items(nn).ToString)
-                            imr = Val(ListBox6.Items(nn1).ToString)
+                        If ClickY - mh.Gosa <= Val(ListBox6.Items(nn1).ToString) And Val(ListBox6.Items(nn1).ToString) <= ClickY + mh.Gosa Then
+                            ClickX = Val(ListBox5.Items(nn).ToString)
+                            ClickY = Val(ListBox6.Items(nn1).ToString)
                             Exit Sub
                         End If
                     Next nn1
@@ -291,7 +291,7 @@ go11:
 err_:
     End Sub
 
-    Private Sub tim()
+    Private Sub FillSinDataListBoxes()
         Dim ban As Integer
         ListBox5.Items.Clear()
         ListBox6.Items.Clear()

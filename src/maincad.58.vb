@@ -3,7 +3,7 @@ Imports System.Math
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
-    Private Sub tin()
+    Private Sub AddCadDataCrossPoints()
         Dim ao1, ao2, at1, at2, ct1, ct2, det, ar1, ar2, bg1, bg2 As Double
         Dim sx1, sy1, sx2, sy2, sx3, sy3, sx4, sy4, dx As Double
         Dim i, j As Integer
@@ -19,7 +19,7 @@ Partial Public Class maincad
         sx4 = 0.0
         sy4 = 0.0
 
-        imu = 0
+        CrossPointCount = 0
         dx = 0.000001
 
         '   一時アドバンスデータがある時は、3次元データに加える
@@ -134,14 +134,14 @@ Partial Public Class maincad
                                     End If
                                 End If
 
-                                imu = imu + 1
-                                ' On overflow imu is left at 4001 and that point is not stored.
+                                CrossPointCount = CrossPointCount + 1
+                                ' On overflow CrossPointCount is left at 4001 and that point is not stored.
                                 ' imt needs rows 1 to 4000.
-                                If imu > 4000 Then
+                                If CrossPointCount > 4000 Then
                                     Exit Sub
                                 End If
-                                imt(imu, 0) = cpx
-                                imt(imu, 1) = cpy
+                                imt(CrossPointCount, 0) = cpx
+                                imt(CrossPointCount, 1) = cpy
                             End If
                         End If
                     Next j

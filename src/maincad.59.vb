@@ -3,10 +3,10 @@ Partial Public Class maincad
 
     ''' <summary>
     ''' Adds to imt every point where two segments of the layer chosen by mh.Kaisu cross strictly
-    ''' inside both segments. imu is not reset here, so new points are appended after whatever imt
+    ''' inside both segments. CrossPointCount is not reset here, so new points are appended after whatever imt
     ''' already holds. Rows start at 1; column 0 is x and column 1 is y.
     ''' </summary>
-    Private Sub tio()
+    Private Sub AddDxfCrossPoints()
         Dim a1 As Double, a2 As Double, a3 As Double, a4 As Double, a5 As Double, a6 As Double, _
         a7 As Double, a8 As Double, a9 As Double, a10 As Double, a11 As Double, a12 As Double
         Dim ii As Integer, jj As Integer
@@ -103,14 +103,14 @@ Partial Public Class maincad
                         End If
                     End If
 
-                    ' The count is raised before the limit check. On the 4001st point imu is left
+                    ' The count is raised before the limit check. On the 4001st point CrossPointCount is left
                     ' at 4001 with nothing stored, and the remaining pairs are not examined.
-                    imu = imu + 1
-                    If imu > 4000 Then
+                    CrossPointCount = CrossPointCount + 1
+                    If CrossPointCount > 4000 Then
                         Exit Sub
                     End If
-                    imt(imu, 0) = jx
-                    imt(imu, 1) = jy
+                    imt(CrossPointCount, 0) = jx
+                    imt(CrossPointCount, 1) = jy
 jyouhou:
                 Next
             Next
@@ -184,12 +184,12 @@ jyouhou:
                         End If
                     End If
 
-                    imu = imu + 1
-                    If imu > 4000 Then
+                    CrossPointCount = CrossPointCount + 1
+                    If CrossPointCount > 4000 Then
                         Exit Sub
                     End If
-                    imt(imu, 0) = jx
-                    imt(imu, 1) = jy
+                    imt(CrossPointCount, 0) = jx
+                    imt(CrossPointCount, 1) = jy
 jyouhou2:
                 Next
             Next
@@ -262,12 +262,12 @@ jyouhou2:
                         End If
                     End If
 
-                    imu = imu + 1
-                    If imu > 4000 Then
+                    CrossPointCount = CrossPointCount + 1
+                    If CrossPointCount > 4000 Then
                         Exit Sub
                     End If
-                    imt(imu, 0) = jx
-                    imt(imu, 1) = jy
+                    imt(CrossPointCount, 0) = jx
+                    imt(CrossPointCount, 1) = jy
 jyouhou3:
                 Next
             Next

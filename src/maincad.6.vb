@@ -62,15 +62,15 @@ Partial Public Class maincad
         End If
 
         ' Settings must be loaded here, before slots 95 and 96 are read below. A missing file
-        ' routes to tga instead.
+        ' routes to SetDefaultKankyoSettei instead.
         If Dir(KihonFolder & ml.µЭ, FileAttribute.Normal) = "" Then
-            tga()
+            SetDefaultKankyoSettei()
         Else
             tenpu_yobiDraw()
         End If
 
         If Dir(KihonFolder & ml.nhb, FileAttribute.Normal) = "" Then
-            tgc()
+            SaveDefaultChitairyokuKankyo()
         Else
             tenpu_CHITAIRYOKU()
         End If
@@ -186,7 +186,7 @@ NETROCK:
         Me.Height = (700)
         Me.MinimumSize = New Size(100, 100)
         ' The stored settings read above are applied over the default size.
-        tgb()
+        ApplyKankyoSettei()
 
         GroupBox1.Left = (9)
         GroupBox1.Top = (49)
@@ -481,7 +481,7 @@ NETROCK:
 
         Siyoban = ""
 
-        iiy = New ma.mh.mj(TabControl1)
+        MainTabPageSwitcher = New ma.mh.mj(TabControl1)
 
         ' Items 50 to 75 inclusive, 26 integer entries.
         For k = 50 To 75
@@ -489,7 +489,7 @@ NETROCK:
         Next
 
         Call SET_地域グループ()
-        Call toj()
+        Call FillHasiraHutanSpecLists()
 
         ' Falls back to KihonFolder; the warning appears only when a path was actually configured.
         If System.IO.Directory.Exists(DATADRIVE) = True Then
@@ -1094,11 +1094,11 @@ TAIKENBAN:
                 ' edited.
                 Timer2.Enabled = False
                 FileChk = 1
-                ' tgx takes a name held in iqh before the open dialog's, so the argument is handed
+                ' LoadProjectFile takes a name held in LoadFileNameOverride before the open dialog's, so the argument is handed
                 ' over there for this one read.
-                iqh = DropFileName
-                Call tgx()
-                iqh = ""
+                LoadFileNameOverride = DropFileName
+                Call LoadProjectFile()
+                LoadFileNameOverride = ""
 
                 If JidoHozonChk Then
                     Timer2.Enabled = True
@@ -1162,7 +1162,7 @@ TAIKENBAN:
 
             End If
 
-            Call tlx()
+            Call PushRirekiNameToTop()
 
             If FormNameChk = False Then
                 Me.Text = ml.ishiki0 & Komoku(0)
@@ -1196,14 +1196,14 @@ DONE:
 
         ' Runs only when KOJIFOLDACount is positive.
         If KOJIFOLDACount > 0 Then
-            tii()
+            BuildYomikomiRirekiMenu()
         End If
 
         ' AppActivate raises when no window has that title, and the error is passed over.
         AppActivate(ml.KIHONMAGVIEW)
 
-        ' Depends on iiy created earlier in this method.
-        iiy.ChangeTabPageVisible(7, False)
+        ' Depends on MainTabPageSwitcher created earlier in this method.
+        MainTabPageSwitcher.ChangeTabPageVisible(7, False)
 
         TopMost = False
 

@@ -1,28 +1,28 @@
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
-    Private imi As Object
-    Private imk As Object
-    Private imm As Object
-    Private imo As Object
-    Private imv, imx, imy As Integer
+    Private DragStartX As Object
+    Private DragEndX As Object
+    Private DragStartY As Object
+    Private DragEndY As Object
+    Private PickedCadRow, PickedMensekiRow, PickedKabetyoRow As Integer
 
     ''' <summary>
-    ''' Puts the midpoint of the selected line into imq, imr, cut toward zero to one decimal. If
-    ''' there is no usable selection it beeps and leaves imq, imr unchanged.
+    ''' Puts the midpoint of the selected line into ClickX, ClickY, cut toward zero to one decimal. If
+    ''' there is no usable selection it beeps and leaves ClickX, ClickY unchanged.
     ''' </summary>
-    Private Sub tip()
+    Private Sub SnapToLineMidpoint()
         '中点
-        tkv()
-        ' Work line mode is taken only when imv is 0. With mode 20 and imv > 0, the code falls
+        PickNearestElement()
+        ' Work line mode is taken only when PickedCadRow is 0. With mode 20 and PickedCadRow > 0, the code falls
         ' through to the layer and drawing branches below.
-        If ma.mh.WorkSentakuSyile = 20 And imv = 0 Then
-            tlo()
+        If ma.mh.WorkSentakuSyile = 20 And PickedCadRow = 0 Then
+            FindNearestWorkLine()
             If ma.mh.WWorkLine > 0 Then
                 ' For endpoints x 1.0 and 2.25: (3.25 / 2) * 10 = 16.25, and Fix gives 16, so the
                 ' result is 1.6. Fix cuts toward zero, so -1.625 gives -1.6, not -1.7.
-                imq = Fix((imz(ma.mh.WWorkLine - 1, 1) + imz(ma.mh.WWorkLine - 1, 3)) / 2 * 10) / 10
-                imr = Fix((imz(ma.mh.WWorkLine - 1, 2) + imz(ma.mh.WWorkLine - 1, 4)) / 2 * 10) / 10
+                ClickX = Fix((imz(ma.mh.WWorkLine - 1, 1) + imz(ma.mh.WWorkLine - 1, 3)) / 2 * 10) / 10
+                ClickY = Fix((imz(ma.mh.WWorkLine - 1, 2) + imz(ma.mh.WWorkLine - 1, 4)) / 2 * 10) / 10
             Else
                 Console.Beep()
             End If
@@ -30,34 +30,34 @@ Partial Public Class maincad
         End If
 
         If バックデータ表示ToolStripMenuItem.Checked = True Then
-            If imv > 0 Then
+            If PickedCadRow > 0 Then
                 ' A Kaisu other than 1, 2 or 3 sets nothing and does not beep.
                 If ma.mh.Kaisu = 1 Then
-                    imq = Fix((ma.mh.DxfData1(imv, 1) + ma.mh.DxfData1(imv, 3)) / 2 * 10) / 10
-                    imr = Fix((ma.mh.DxfData1(imv, 2) + ma.mh.DxfData1(imv, 4)) / 2 * 10) / 10
+                    ClickX = Fix((ma.mh.DxfData1(PickedCadRow, 1) + ma.mh.DxfData1(PickedCadRow, 3)) / 2 * 10) / 10
+                    ClickY = Fix((ma.mh.DxfData1(PickedCadRow, 2) + ma.mh.DxfData1(PickedCadRow, 4)) / 2 * 10) / 10
                 ElseIf ma.mh.Kaisu = 2 Then
-                    imq = Fix((ma.mh.DxfData2(imv, 1) + ma.mh.DxfData2(imv, 3)) / 2 * 10) / 10
-                    imr = Fix((ma.mh.DxfData2(imv, 2) + ma.mh.DxfData2(imv, 4)) / 2 * 10) / 10
+                    ClickX = Fix((ma.mh.DxfData2(PickedCadRow, 1) + ma.mh.DxfData2(PickedCadRow, 3)) / 2 * 10) / 10
+                    ClickY = Fix((ma.mh.DxfData2(PickedCadRow, 2) + ma.mh.DxfData2(PickedCadRow, 4)) / 2 * 10) / 10
                 ElseIf ma.mh.Kaisu = 3 Then
-                    imq = Fix((ma.mh.DxfData3(imv, 1) + ma.mh.DxfData3(imv, 3)) / 2 * 10) / 10
-                    imr = Fix((ma.mh.DxfData3(imv, 2) + ma.mh.DxfData3(imv, 4)) / 2 * 10) / 10
+                    ClickX = Fix((ma.mh.DxfData3(PickedCadRow, 1) + ma.mh.DxfData3(PickedCadRow, 3)) / 2 * 10) / 10
+                    ClickY = Fix((ma.mh.DxfData3(PickedCadRow, 2) + ma.mh.DxfData3(PickedCadRow, 4)) / 2 * 10) / 10
                 End If
             Else
                 Console.Beep()
             End If
         Else
-            ' Exactly one of imv, imx, imy must mark a selection, with -1 meaning none for imx and
-            ' imy. No selection, or more than one, beeps.
-            If imv > 0 And imx = -1 And imy = -1 Then
-                imq = Fix((ma.mh.CadData(imv, 1) + ma.mh.CadData(imv, 3)) / 2 * 10) / 10
-                imr = Fix((ma.mh.CadData(imv, 2) + ma.mh.CadData(imv, 4)) / 2 * 10) / 10
-            ElseIf imv = 0 And imx > -1 And imy = -1 Then
+            ' Exactly one of PickedCadRow, PickedMensekiRow, PickedKabetyoRow must mark a selection, with -1 meaning none for PickedMensekiRow and
+            ' PickedKabetyoRow. No selection, or more than one, beeps.
+            If PickedCadRow > 0 And PickedMensekiRow = -1 And PickedKabetyoRow = -1 Then
+                ClickX = Fix((ma.mh.CadData(PickedCadRow, 1) + ma.mh.CadData(PickedCadRow, 3)) / 2 * 10) / 10
+                ClickY = Fix((ma.mh.CadData(PickedCadRow, 2) + ma.mh.CadData(PickedCadRow, 4)) / 2 * 10) / 10
+            ElseIf PickedCadRow = 0 And PickedMensekiRow > -1 And PickedKabetyoRow = -1 Then
                 ' Area and wall rows keep their endpoints in columns 1, 2 and 4, 5, not 1 to 4.
-                imq = Fix((ma.mh.MensekiData(imx, 1) + ma.mh.MensekiData(imx, 4)) / 2 * 10) / 10
-                imr = Fix((ma.mh.MensekiData(imx, 2) + ma.mh.MensekiData(imx, 5)) / 2 * 10) / 10
-            ElseIf imv = 0 And imx = -1 And imy > -1 Then
-                imq = Fix((ma.mh.KabetyoData(imy, 1) + ma.mh.KabetyoData(imy, 4)) / 2 * 10) / 10
-                imr = Fix((ma.mh.KabetyoData(imy, 2) + ma.mh.KabetyoData(imy, 5)) / 2 * 10) / 10
+                ClickX = Fix((ma.mh.MensekiData(PickedMensekiRow, 1) + ma.mh.MensekiData(PickedMensekiRow, 4)) / 2 * 10) / 10
+                ClickY = Fix((ma.mh.MensekiData(PickedMensekiRow, 2) + ma.mh.MensekiData(PickedMensekiRow, 5)) / 2 * 10) / 10
+            ElseIf PickedCadRow = 0 And PickedMensekiRow = -1 And PickedKabetyoRow > -1 Then
+                ClickX = Fix((ma.mh.KabetyoData(PickedKabetyoRow, 1) + ma.mh.KabetyoData(PickedKabetyoRow, 4)) / 2 * 10) / 10
+                ClickY = Fix((ma.mh.KabetyoData(PickedKabetyoRow, 2) + ma.mh.KabetyoData(PickedKabetyoRow, 5)) / 2 * 10) / 10
             Else
                 Console.Beep()
             End If
@@ -66,25 +66,25 @@ Partial Public Class maincad
     End Sub
 
     ''' <summary>
-    ''' Only checks that a line is selected and beeps if not. It changes neither imq nor imr.
+    ''' Only checks that a line is selected and beeps if not. It changes neither ClickX nor ClickY.
     ''' </summary>
-    Private Sub tiq()
+    Private Sub BeepIfNoLineSelected()
         If ma.mh.WorkSentakuSyile = 20 Then
-            tlo()
+            FindNearestWorkLine()
             If ma.mh.WWorkLine = 0 Then Console.Beep()
         Else
-            tkv()
-            If imv = 0 And imx = -1 And imy = -1 Then Console.Beep()
+            PickNearestElement()
+            If PickedCadRow = 0 And PickedMensekiRow = -1 And PickedKabetyoRow = -1 Then Console.Beep()
         End If
 
     End Sub
 
     ''' <summary>
-    ''' Puts into imq, imr the foot of the perpendicular from the cursor to the infinite line
+    ''' Puts into ClickX, ClickY the foot of the perpendicular from the cursor to the infinite line
     ''' through the selected endpoints. The foot is not clamped to the segment and not rounded to
     ''' 0.1.
     ''' </summary>
-    Private Sub tir()
+    Private Sub SnapToPerpendicularFoot()
         '垂線の足
         Dim x1 As Double
         Dim x2 As Double
@@ -110,25 +110,25 @@ Partial Public Class maincad
         Dim footY As Double
 
         If ma.mh.WorkSentakuSyile <> 20 Then
-            tkv()
+            PickNearestElement()
             eps = 0.000001
             If バックデータ表示ToolStripMenuItem.Checked = True Then
-                If imv > 0 Then
+                If PickedCadRow > 0 Then
                     If ma.mh.Kaisu = 1 Then
-                        x1 = ma.mh.DxfData1(imv, 1)
-                        x2 = ma.mh.DxfData1(imv, 3)
-                        y1 = ma.mh.DxfData1(imv, 2)
-                        y2 = ma.mh.DxfData1(imv, 4)
+                        x1 = ma.mh.DxfData1(PickedCadRow, 1)
+                        x2 = ma.mh.DxfData1(PickedCadRow, 3)
+                        y1 = ma.mh.DxfData1(PickedCadRow, 2)
+                        y2 = ma.mh.DxfData1(PickedCadRow, 4)
                     ElseIf ma.mh.Kaisu = 2 Then
-                        x1 = ma.mh.DxfData2(imv, 1)
-                        x2 = ma.mh.DxfData2(imv, 3)
-                        y1 = ma.mh.DxfData2(imv, 2)
-                        y2 = ma.mh.DxfData2(imv, 4)
+                        x1 = ma.mh.DxfData2(PickedCadRow, 1)
+                        x2 = ma.mh.DxfData2(PickedCadRow, 3)
+                        y1 = ma.mh.DxfData2(PickedCadRow, 2)
+                        y2 = ma.mh.DxfData2(PickedCadRow, 4)
                     ElseIf ma.mh.Kaisu = 3 Then
-                        x1 = ma.mh.DxfData3(imv, 1)
-                        x2 = ma.mh.DxfData3(imv, 3)
-                        y1 = ma.mh.DxfData3(imv, 2)
-                        y2 = ma.mh.DxfData3(imv, 4)
+                        x1 = ma.mh.DxfData3(PickedCadRow, 1)
+                        x2 = ma.mh.DxfData3(PickedCadRow, 3)
+                        y1 = ma.mh.DxfData3(PickedCadRow, 2)
+                        y2 = ma.mh.DxfData3(PickedCadRow, 4)
                     End If
                     If y2 < y1 Then
                         tmp1 = x1
@@ -145,7 +145,7 @@ Partial Public Class maincad
                     lenSq = dx ^ 2 + dy ^ 2
                     ' A squared length under 1e-6 means a length under 0.001. Such a line has no
                     ' usable direction, and det below would be near zero, so it beeps and leaves
-                    ' imq, imr unchanged. An unmatched Kaisu leaves all endpoints at 0 and ends
+                    ' ClickX, ClickY unchanged. An unmatched Kaisu leaves all endpoints at 0 and ends
                     ' here too.
                     If lenSq < eps Then Console.Beep() : Exit Sub
                     a1 = -dy
@@ -154,11 +154,11 @@ Partial Public Class maincad
                     ' drawFlag picks which cursor pair is used. The cursor is cut toward zero to
                     ' 0.1 before projecting.
                     If ma.mh.drawFlag = True Then
-                        px = Fix(imi * 10) / 10
-                        py = Fix(imm * 10) / 10
+                        px = Fix(DragStartX * 10) / 10
+                        py = Fix(DragStartY * 10) / 10
                     Else
-                        px = Fix(imk * 10) / 10
-                        py = Fix(imo * 10) / 10
+                        px = Fix(DragEndX * 10) / 10
+                        py = Fix(DragEndY * 10) / 10
                     End If
                     a2 = b1
                     b2 = -a1
@@ -170,17 +170,17 @@ Partial Public Class maincad
                     ' cursor at (3,5): c2 = -30 and det = -100, so footX = 3 and footY = 0.
                     footX = (b1 * c2 - b2 * c1) / det
                     footY = (a2 * c1 - a1 * c2) / det
-                    imq = footX
-                    imr = footY
+                    ClickX = footX
+                    ClickY = footY
                 Else
                     Console.Beep()
                 End If
             Else
-                If imv > 0 And imx = -1 And imy = -1 Then
-                    x1 = ma.mh.CadData(imv, 1)
-                    x2 = ma.mh.CadData(imv, 3)
-                    y1 = ma.mh.CadData(imv, 2)
-                    y2 = ma.mh.CadData(imv, 4)
+                If PickedCadRow > 0 And PickedMensekiRow = -1 And PickedKabetyoRow = -1 Then
+                    x1 = ma.mh.CadData(PickedCadRow, 1)
+                    x2 = ma.mh.CadData(PickedCadRow, 3)
+                    y1 = ma.mh.CadData(PickedCadRow, 2)
+                    y2 = ma.mh.CadData(PickedCadRow, 4)
                     If y2 < y1 Then
                         tmp1 = x1
                         tmp2 = x2
@@ -199,11 +199,11 @@ Partial Public Class maincad
                     b1 = dx
                     c1 = x1 * dy - y1 * dx
                     If ma.mh.drawFlag = True Then
-                        px = Fix(imi * 10) / 10
-                        py = Fix(imm * 10) / 10
+                        px = Fix(DragStartX * 10) / 10
+                        py = Fix(DragStartY * 10) / 10
                     Else
-                        px = Fix(imk * 10) / 10
-                        py = Fix(imo * 10) / 10
+                        px = Fix(DragEndX * 10) / 10
+                        py = Fix(DragEndY * 10) / 10
                     End If
                     a2 = b1
                     b2 = -a1
@@ -211,13 +211,13 @@ Partial Public Class maincad
                     det = a1 * b2 - a2 * b1
                     footX = (b1 * c2 - b2 * c1) / det
                     footY = (a2 * c1 - a1 * c2) / det
-                    imq = footX
-                    imr = footY
-                ElseIf imv = 0 And imx > -1 And imy = -1 Then
-                    x1 = ma.mh.MensekiData(imx, 1)
-                    x2 = ma.mh.MensekiData(imx, 4)
-                    y1 = ma.mh.MensekiData(imx, 2)
-                    y2 = ma.mh.MensekiData(imx, 5)
+                    ClickX = footX
+                    ClickY = footY
+                ElseIf PickedCadRow = 0 And PickedMensekiRow > -1 And PickedKabetyoRow = -1 Then
+                    x1 = ma.mh.MensekiData(PickedMensekiRow, 1)
+                    x2 = ma.mh.MensekiData(PickedMensekiRow, 4)
+                    y1 = ma.mh.MensekiData(PickedMensekiRow, 2)
+                    y2 = ma.mh.MensekiData(PickedMensekiRow, 5)
                     If y2 < y1 Then
                         tmp1 = x1
                         tmp2 = x2
@@ -236,11 +236,11 @@ Partial Public Class maincad
                     b1 = dx
                     c1 = x1 * dy - y1 * dx
                     If ma.mh.drawFlag = True Then
-                        px = Fix(imi * 10) / 10
-                        py = Fix(imm * 10) / 10
+                        px = Fix(DragStartX * 10) / 10
+                        py = Fix(DragStartY * 10) / 10
                     Else
-                        px = Fix(imk * 10) / 10
-                        py = Fix(imo * 10) / 10
+                        px = Fix(DragEndX * 10) / 10
+                        py = Fix(DragEndY * 10) / 10
                     End If
                     a2 = b1
                     b2 = -a1
@@ -248,13 +248,13 @@ Partial Public Class maincad
                     det = a1 * b2 - a2 * b1
                     footX = (b1 * c2 - b2 * c1) / det
                     footY = (a2 * c1 - a1 * c2) / det
-                    imq = footX
-                    imr = footY
-                ElseIf imv = 0 And imx = -1 And imy > -1 Then
-                    x1 = ma.mh.KabetyoData(imy, 1)
-                    x2 = ma.mh.KabetyoData(imy, 4)
-                    y1 = ma.mh.KabetyoData(imy, 2)
-                    y2 = ma.mh.KabetyoData(imy, 5)
+                    ClickX = footX
+                    ClickY = footY
+                ElseIf PickedCadRow = 0 And PickedMensekiRow = -1 And PickedKabetyoRow > -1 Then
+                    x1 = ma.mh.KabetyoData(PickedKabetyoRow, 1)
+                    x2 = ma.mh.KabetyoData(PickedKabetyoRow, 4)
+                    y1 = ma.mh.KabetyoData(PickedKabetyoRow, 2)
+                    y2 = ma.mh.KabetyoData(PickedKabetyoRow, 5)
                     If y2 < y1 Then
                         tmp1 = x1
                         tmp2 = x2
@@ -273,11 +273,11 @@ Partial Public Class maincad
                     b1 = dx
                     c1 = x1 * dy - y1 * dx
                     If ma.mh.drawFlag = True Then
-                        px = Fix(imi * 10) / 10
-                        py = Fix(imm * 10) / 10
+                        px = Fix(DragStartX * 10) / 10
+                        py = Fix(DragStartY * 10) / 10
                     Else
-                        px = Fix(imk * 10) / 10
-                        py = Fix(imo * 10) / 10
+                        px = Fix(DragEndX * 10) / 10
+                        py = Fix(DragEndY * 10) / 10
                     End If
                     a2 = b1
                     b2 = -a1
@@ -285,14 +285,14 @@ Partial Public Class maincad
                     det = a1 * b2 - a2 * b1
                     footX = (b1 * c2 - b2 * c1) / det
                     footY = (a2 * c1 - a1 * c2) / det
-                    imq = footX
-                    imr = footY
+                    ClickX = footX
+                    ClickY = footY
                 Else
                     Console.Beep()
                 End If
             End If
         Else
-            tlo()
+            FindNearestWorkLine()
             eps = 0.000001
             ' WWorkLine counts work lines from 1. A value of 0 means none is selected.
             If ma.mh.WWorkLine > 0 Then
@@ -318,11 +318,11 @@ Partial Public Class maincad
                 b1 = dx
                 c1 = x1 * dy - y1 * dx
                 If ma.mh.drawFlag = True Then
-                    px = Fix(imi * 10) / 10
-                    py = Fix(imm * 10) / 10
+                    px = Fix(DragStartX * 10) / 10
+                    py = Fix(DragStartY * 10) / 10
                 Else
-                    px = Fix(imk * 10) / 10
-                    py = Fix(imo * 10) / 10
+                    px = Fix(DragEndX * 10) / 10
+                    py = Fix(DragEndY * 10) / 10
                 End If
                 a2 = b1
                 b2 = -a1
@@ -330,8 +330,8 @@ Partial Public Class maincad
                 det = a1 * b2 - a2 * b1
                 footX = (b1 * c2 - b2 * c1) / det
                 footY = (a2 * c1 - a1 * c2) / det
-                imq = footX
-                imr = footY
+                ClickX = footX
+                ClickY = footY
             Else
                 Console.Beep()
             End If

@@ -7,26 +7,26 @@ Partial Public Class maincad
     ''' type code in column 0 and a group key in column 9. Deleting a row zeroes all 16 columns, so
     ''' LineCount and the other row indexes do not change.
     ''' </summary>
-    Private Sub tis()
+    Private Sub DeleteClickedLineOrGroup()
         '単線削除
         Dim s(15) As Object
         Dim d1 As Integer
         Dim sw As Integer
         sw = 0
-        ' imv is tested right after this call; zero takes the Else path, which tries the other
+        ' PickedCadRow is tested right after this call; zero takes the Else path, which tries the other
         ' pickers.
-        Call tkv()
-        If imv <> 0 Then
+        Call PickNearestElement()
+        If PickedCadRow <> 0 Then
             ' Removed rows are copied into imz from row 1 with their count in ina, or into inj
             ' with their count in ink, so the deletion can be undone.
             If ma.mh.WorkSentakuSyile = 1 Then
                 For s1 As Integer = 0 To 15
-                    imz(1, s1) = ma.mh.CadData(imv, s1)
-                    ma.mh.CadData(imv, s1) = 0
+                    imz(1, s1) = ma.mh.CadData(PickedCadRow, s1)
+                    ma.mh.CadData(PickedCadRow, s1) = 0
                 Next
                 ina = 1
             ElseIf ma.mh.WorkSentakuSyile = 8 Then
-                If ma.mh.CadData(imv, 0) = 14 Then
+                If ma.mh.CadData(PickedCadRow, 0) = 14 Then
                     ink = 0
                     ' Every buffer row from 0 to 100 is cleared first, so a smaller group leaves
                     ' no old rows behind.
@@ -37,7 +37,7 @@ Partial Public Class maincad
                     Next
                     ' The group key is saved before the scan because the clicked row is itself
                     ' zeroed inside the loop.
-                    s(9) = ma.mh.CadData(imv, 9)
+                    s(9) = ma.mh.CadData(PickedCadRow, 9)
                     d1 = 0
                     For s1 As Integer = 1 To ma.mh.LineCount
                         If ma.mh.CadData(s1, 0) = 14 And ma.mh.CadData(s1, 9) = s(9) Then
@@ -55,15 +55,15 @@ Partial Public Class maincad
                     ToolStrip戻る.Enabled = True
                     戻るToolStripMenuItem.Enabled = True
                 Else
-                    imv = 0
+                    PickedCadRow = 0
                     Call System.Console.Beep()
                     Exit Sub
                 End If
             ElseIf ma.mh.WorkSentakuSyile = 12 Then
-                If ma.mh.CadData(imv, 0) = 1 Then
+                If ma.mh.CadData(PickedCadRow, 0) = 1 Then
                     For s1 As Integer = 0 To 15
-                        imz(1, s1) = ma.mh.CadData(imv, s1)
-                        ma.mh.CadData(imv, s1) = 0
+                        imz(1, s1) = ma.mh.CadData(PickedCadRow, s1)
+                        ma.mh.CadData(PickedCadRow, s1) = 0
                     Next
                     ina = 1
                     GoTo Cancel_0
@@ -71,10 +71,10 @@ Partial Public Class maincad
                     GoTo Cancel
                 End If
             ElseIf ma.mh.WorkSentakuSyile = 13 Then
-                If ma.mh.CadData(imv, 0) = 1 Then
+                If ma.mh.CadData(PickedCadRow, 0) = 1 Then
                     For s1 As Integer = 0 To 15
-                        imz(1, s1) = ma.mh.CadData(imv, s1)
-                        ma.mh.CadData(imv, s1) = 0
+                        imz(1, s1) = ma.mh.CadData(PickedCadRow, s1)
+                        ma.mh.CadData(PickedCadRow, s1) = 0
                     Next
                     ina = 1
                     GoTo Cancel_0
@@ -82,36 +82,36 @@ Partial Public Class maincad
                     GoTo Cancel
                 End If
             ElseIf ma.mh.WorkSentakuSyile = 9 Then
-                If ma.mh.CadData(imv, 0) = 1 Or ma.mh.CadData(imv, 0) = 41 Then
+                If ma.mh.CadData(PickedCadRow, 0) = 1 Or ma.mh.CadData(PickedCadRow, 0) = 41 Then
                     For s1 As Integer = 0 To 15
-                        imz(1, s1) = ma.mh.CadData(imv, s1)
-                        ma.mh.CadData(imv, s1) = 0
+                        imz(1, s1) = ma.mh.CadData(PickedCadRow, s1)
+                        ma.mh.CadData(PickedCadRow, s1) = 0
                     Next
                     ina = 1
                 End If
             ElseIf ma.mh.WorkSentakuSyile = 11 Then
-                If ma.mh.CadData(imv, 0) = 1 Then
+                If ma.mh.CadData(PickedCadRow, 0) = 1 Then
                     For s1 As Integer = 0 To 15
-                        imz(1, s1) = ma.mh.CadData(imv, s1)
-                        ma.mh.CadData(imv, s1) = 0
+                        imz(1, s1) = ma.mh.CadData(PickedCadRow, s1)
+                        ma.mh.CadData(PickedCadRow, s1) = 0
                     Next
                     ina = 1
                     GoTo Cancel
-                ElseIf ma.mh.CadData(imv, 0) = 12 Then
+                ElseIf ma.mh.CadData(PickedCadRow, 0) = 12 Then
                     ink = 0
                     For s1 As Integer = 0 To 15
                         inj(1, s1) = 0
                     Next
                     For s1 As Integer = 0 To 15
-                        inj(1, s1) = ma.mh.CadData(imv, s1)
-                        ma.mh.CadData(imv, s1) = 0
+                        inj(1, s1) = ma.mh.CadData(PickedCadRow, s1)
+                        ma.mh.CadData(PickedCadRow, s1) = 0
                     Next
                     ink = 1
                     ToolStrip戻る.Enabled = True
                     戻るToolStripMenuItem.Enabled = True
 
                     GoTo Cancel
-                ElseIf ma.mh.CadData(imv, 0) = 13 Then
+                ElseIf ma.mh.CadData(PickedCadRow, 0) = 13 Then
                     ink = 0
                     For s1 As Integer = 0 To 100
                         For s2 As Integer = 0 To 15
@@ -120,7 +120,7 @@ Partial Public Class maincad
                     Next
                     ' The key is saved for the same reason as in the single-row group case,
                     ' because the clicked row is zeroed during the scan.
-                    s(9) = ma.mh.CadData(imv, 9)
+                    s(9) = ma.mh.CadData(PickedCadRow, 9)
                     d1 = 0
                     For s1 As Integer = 1 To ma.mh.LineCount
                         If ma.mh.CadData(s1, 0) = 13 And ma.mh.CadData(s1, 9) = s(9) Then
@@ -137,23 +137,23 @@ Partial Public Class maincad
 
                     GoTo Cancel
                 Else
-                    imv = 0
+                    PickedCadRow = 0
                     Call System.Console.Beep()
                     Exit Sub
                 End If
             ElseIf ma.mh.WorkSentakuSyile = 0 Then
-                If ma.mh.CadData(imv, 0) = 1 Then
+                If ma.mh.CadData(PickedCadRow, 0) = 1 Then
                     For s1 As Integer = 0 To 15
-                        imz(1, s1) = ma.mh.CadData(imv, s1)
-                        ma.mh.CadData(imv, s1) = 0
+                        imz(1, s1) = ma.mh.CadData(PickedCadRow, s1)
+                        ma.mh.CadData(PickedCadRow, s1) = 0
                     Next
                     ina = 1
                     GoTo Cancel
-                ElseIf ma.mh.CadData(imv, 0) = 2 Then
+                ElseIf ma.mh.CadData(PickedCadRow, 0) = 2 Then
                     CheckＤＦ床面積.Checked = False
                     For s1 As Integer = 0 To 15
                         ' The whole clicked row is copied, but only column 9 is compared below.
-                        s(s1) = ma.mh.CadData(imv, s1)
+                        s(s1) = ma.mh.CadData(PickedCadRow, s1)
                     Next
                     d1 = 0
                     For s1 As Integer = 1 To ma.mh.LineCount
@@ -172,10 +172,10 @@ Partial Public Class maincad
                         End If
                     Next
                     GoTo Cancel
-                ElseIf ma.mh.CadData(imv, 0) = 5 Then
+                ElseIf ma.mh.CadData(PickedCadRow, 0) = 5 Then
                     CheckＤＦ床面積.Checked = False
                     For s1 As Integer = 0 To 15
-                        s(s1) = ma.mh.CadData(imv, s1)
+                        s(s1) = ma.mh.CadData(PickedCadRow, s1)
                     Next
                     d1 = 0
                     For s1 As Integer = 1 To ma.mh.LineCount
@@ -193,10 +193,10 @@ Partial Public Class maincad
                         End If
                     Next
                     GoTo Cancel
-                ElseIf ma.mh.CadData(imv, 0) = 500 Then
+                ElseIf ma.mh.CadData(PickedCadRow, 0) = 500 Then
                     CheckＤＦ床面積.Checked = False
                     For s1 As Integer = 0 To 15
-                        s(s1) = ma.mh.CadData(imv, s1)
+                        s(s1) = ma.mh.CadData(PickedCadRow, s1)
                     Next
                     d1 = 0
                     For s1 As Integer = 1 To ma.mh.LineCount
@@ -212,38 +212,38 @@ Partial Public Class maincad
                     ina = d1
                     GoTo Cancel
                 Else
-                    imv = 0
+                    PickedCadRow = 0
                     Call System.Console.Beep()
                     Exit Sub
                 End If
             ElseIf ma.mh.WorkSentakuSyile = 6 Then
-                If ma.mh.CadData(imv, 0) = 1 Then
+                If ma.mh.CadData(PickedCadRow, 0) = 1 Then
                     For s1 As Integer = 0 To 15
-                        imz(1, s1) = ma.mh.CadData(imv, s1)
-                        ma.mh.CadData(imv, s1) = 0
+                        imz(1, s1) = ma.mh.CadData(PickedCadRow, s1)
+                        ma.mh.CadData(PickedCadRow, s1) = 0
                     Next
                     ina = 1
-                ElseIf ma.mh.CadData(imv, 0) = 10 Then
+                ElseIf ma.mh.CadData(PickedCadRow, 0) = 10 Then
                     CheckＤＦ床面積.Checked = False
                     ' With 小屋裏 selected, only rows whose column 15 is zero can be deleted. With
                     ' 太陽Ｐ selected, column 15 must be exactly 1. Val is used because the cells are
                     ' Object.
                     If Radio小屋裏.Checked = True Then
-                        If Val(ma.mh.CadData(imv, 15)) <> 0 Then
-                            imv = 0
+                        If Val(ma.mh.CadData(PickedCadRow, 15)) <> 0 Then
+                            PickedCadRow = 0
                             Call System.Console.Beep()
                             Exit Sub
                         End If
                     ElseIf Radio太陽Ｐ.Checked = True Then
-                        If Val(ma.mh.CadData(imv, 15)) = 1 Then
+                        If Val(ma.mh.CadData(PickedCadRow, 15)) = 1 Then
                         Else
-                            imv = 0
+                            PickedCadRow = 0
                             Call System.Console.Beep()
                             Exit Sub
                         End If
                     End If
                     For s1 As Integer = 0 To 15
-                        s(s1) = ma.mh.CadData(imv, s1)
+                        s(s1) = ma.mh.CadData(PickedCadRow, s1)
                     Next
                     d1 = 0
                     For s1 As Integer = 1 To ma.mh.LineCount
@@ -261,57 +261,57 @@ Partial Public Class maincad
                         End If
                     Next
                 Else
-                    imv = 0
+                    PickedCadRow = 0
                     Call System.Console.Beep()
                     Exit Sub
                 End If
             End If
-' Cancel resets imv. Jumping to Cancel_0 instead keeps imv at the deleted row index when tll runs.
+' Cancel resets PickedCadRow. Jumping to Cancel_0 instead keeps PickedCadRow at the deleted row index when CompactDrawingTables runs.
 Cancel:
-            imv = 0
+            PickedCadRow = 0
 Cancel_0:
-            Call tll()
+            Call CompactDrawingTables()
             ma.mh.TansenSakujoChk = True
         Else
-            ' Nothing was hit directly, so the other pickers are tried in this order: tit, tix,
-            ' tiu, tiy. The first one that leaves ina nonzero ends the method as a successful
+            ' Nothing was hit directly, so the other pickers are tried in this order: PickKaku4Zone, PickKaku4Room,
+            ' PickKaku3Triangle, PickClosedShapeByRay. The first one that leaves ina nonzero ends the method as a successful
             ' deletion.
             If (ma.mh.WorkSentakuSyile = 0 Or ma.mh.WorkSentakuSyile = 6) And ma.mh.Kaku4Count <> 0 Then
-                Call tit()
+                Call PickKaku4Zone()
                 If ina <> 0 Then
                     CheckＤＦ床面積.Checked = False
-                    Call tll()
+                    Call CompactDrawingTables()
                     ma.mh.TansenSakujoChk = True
                     Exit Sub
                 Else
-                    Call tix()
+                    Call PickKaku4Room()
                     If ina <> 0 Then
                         CheckＤＦ床面積.Checked = False
-                        Call tll()
+                        Call CompactDrawingTables()
                         ma.mh.TansenSakujoChk = True
                         Exit Sub
                     End If
                 End If
             End If
             If ma.mh.WorkSentakuSyile = 0 And ma.mh.Kaku3Count <> 0 Then
-                ' Situmei2 is cleared before tiu runs.
+                ' Situmei2 is cleared before PickKaku3Triangle runs.
                 ma.mh.Situmei2 = ""
-                Call tiu()
+                Call PickKaku3Triangle()
                 If ina = 0 Then
                 Else
                     CheckＤＦ床面積.Checked = False
-                    Call tll()
+                    Call CompactDrawingTables()
                     ma.mh.TansenSakujoChk = True
                     Exit Sub
                 End If
             End If
             If ma.mh.WorkSentakuSyile = 0 And ma.mh.TakakuYukaCount <> 0 Then
-                Call tiy()
-                If imv > 0 And ma.mh.CadData(imv, 0) = 500 Then
+                Call PickClosedShapeByRay()
+                If PickedCadRow > 0 And ma.mh.CadData(PickedCadRow, 0) = 500 Then
                     ina = 0
                     d1 = 0
                     ' sw is reused here to hold the column 9 group key of the picked row.
-                    sw = ma.mh.CadData(imv, 9) 'YB
+                    sw = ma.mh.CadData(PickedCadRow, 9) 'YB
                     For s1 As Integer = 1 To ma.mh.LineCount
                         If ma.mh.CadData(s1, 9) = sw And ma.mh.CadData(s1, 0) = 500 Then
                             d1 += 1
@@ -326,7 +326,7 @@ Cancel_0:
                     ina = d1
                     If ina <> 0 Then
                         CheckＤＦ床面積.Checked = False
-                        Call tll()
+                        Call CompactDrawingTables()
                         ma.mh.TansenSakujoChk = True
                         Exit Sub
                     End If

@@ -6,8 +6,8 @@ Partial Public Class maincad
 	Inherits System.Windows.Forms.Form
 
 	Dim ioc As System.Drawing.Graphics
-    Dim ipi As String
-    Private Sub tit()
+    Dim RoomLabelText As String
+    Private Sub PickKaku4Zone()
 		Dim kjind As Object
 		Dim kjkk As Integer
 		Dim nullname As System.Drawing.Rectangle
@@ -66,7 +66,7 @@ Partial Public Class maincad
                         If (ma.mh.wxx2 = ma.mh.wxx1) Then
                             ma.mh.wxx2 = ma.mh.CadData(ln, 1)
                         End If
-                        ipi = ma.mh.CadData(ln, 5)
+                        RoomLabelText = ma.mh.CadData(ln, 5)
                         ma.mh.SitumeiHyoji = ma.mh.CadData(ln, 14)
                         GoTo check1
                     End If
@@ -101,7 +101,7 @@ miss1:
                         End If
                         ' Only this mode formats the label with lmt() and keeps column 15 in kjhwk
                         ' for the label choice below.
-                        ipi = Format(ma.mh.CadData(ln, 5), ma.ml.lmt())
+                        RoomLabelText = Format(ma.mh.CadData(ln, 5), ma.ml.lmt())
                         kjhwk = Val(ma.mh.CadData(ln, 15))
                         GoTo check1
                     End If
@@ -130,7 +130,7 @@ check1:
 
             ' The comparisons are strict, so a point lying exactly on an edge does not select the
             ' zone.
-            If (xmin < imq) And (imq < xmax) And (ymin < imr) And (imr < ymax) Then
+            If (xmin < ClickX) And (ClickX < xmax) And (ymin < ClickY) And (ClickY < ymax) Then
                 If (ma.mh.WorkStyle = 6) Then
                     ma.mh.SentakuKaku4Count = k4cnt
                     ' Index 1 is kept only if some qualifying row still carries index 1 on this
@@ -207,33 +207,33 @@ check1:
                 ' Int truncates, so fractional coordinates lose up to one unit of width or height.
                 nullname.Width = Int(Math.Abs(Val(ma.mh.wxx1) - Val(ma.mh.wxx2)))
                 nullname.Height = Int(Math.Abs(Val(ma.mh.wyy1) - Val(ma.mh.wyy2)))
-                ' WorkStyle 1 fills the zone white on iny, 6 highlights it on iny, and 4 and 5
+                ' WorkStyle 1 fills the zone white on CanvasGraphics, 6 highlights it on CanvasGraphics, and 4 and 5
                 ' highlight it on ioc.
                 If ma.mh.WorkStyle = 1 Then
                     bt1.Dispose()
                     bt1 = New System.Drawing.SolidBrush(System.Drawing.Color.White) '白
 
-                    iny.FillRectangle(bt1, nullname)
+                    CanvasGraphics.FillRectangle(bt1, nullname)
                 ElseIf ma.mh.WorkStyle = 6 Then
                     bt1.Dispose()
                     bt1 = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 204, 255))) '色指定
-                    iny.FillRectangle(bt1, nullname)
+                    CanvasGraphics.FillRectangle(bt1, nullname)
                     mojipen.Dispose()
                     mojipen = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255))) '円の色
-                    iny.DrawRectangle(mojipen, nullname)
+                    CanvasGraphics.DrawRectangle(mojipen, nullname)
 
 
                     If ma.mh.WorkSentakuSyile = 0 Then '作図中線
                         ' Flipping y keeps the text upright. This flip must be undone by the
                         ' matching ScaleTransform below, because every drawing call in between
                         ' uses it.
-                        iny.ScaleTransform(1.0!, -1.0!) 'y軸反転
+                        CanvasGraphics.ScaleTransform(1.0!, -1.0!) 'y軸反転
 
                         bt1.Dispose()
                         bt1 = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
                         ' The 3000 width limit makes longer labels wrap, which changes the
                         ' measured height used for centring.
-                        stritemsize = iny.MeasureString(ipi, fonts1, 3000, strFormat)
+                        stritemsize = CanvasGraphics.MeasureString(RoomLabelText, fonts1, 3000, strFormat)
 
                         ' Centring example: with x from 1000 to 3000 and a text width of 400, SF =
                         ' 2000 - 200 = 1800. With y from 500 to 1500 and a height of 300, PF =
@@ -241,29 +241,29 @@ check1:
                         SF = Int((Val(ma.mh.wxx1) + Val(ma.mh.wxx2)) / 2) - Math.Round(stritemsize.Width / 2, 0)
                         PF = -Int((Val(ma.mh.wyy1) + Val(ma.mh.wyy2)) / 2) - Math.Round(stritemsize.Height / 2, 0)
 
-                        iny.DrawString(ipi, fonts1, bt1, SF, PF)
+                        CanvasGraphics.DrawString(RoomLabelText, fonts1, bt1, SF, PF)
 
-                        iny.ScaleTransform(1.0!, -1.0!)
+                        CanvasGraphics.ScaleTransform(1.0!, -1.0!)
                     ElseIf ma.mh.WorkSentakuSyile = 6 Then  '改訂済みの文字
-                        iny.ScaleTransform(1.0!, -1.0!)
+                        CanvasGraphics.ScaleTransform(1.0!, -1.0!)
 
                         bt1.Dispose()
                         bt1 = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
                         ' A column-15 value of 1 replaces the label with ouw(). Otherwise oux() is
                         ' put in front of the formatted value.
                         If kjhwk = 1 Then
-                            ipi = ma.ml.ouw()
+                            RoomLabelText = ma.ml.ouw()
                         Else
-                            ipi = ma.ml.oux() & ipi
+                            RoomLabelText = ma.ml.oux() & RoomLabelText
                         End If
-                        stritemsize = iny.MeasureString(ipi, fonts1, 3000, strFormat)
+                        stritemsize = CanvasGraphics.MeasureString(RoomLabelText, fonts1, 3000, strFormat)
 
                         SF = Int((Val(ma.mh.wxx1) + Val(ma.mh.wxx2)) / 2) - Math.Round(stritemsize.Width / 2, 0)
                         PF = -Int((Val(ma.mh.wyy1) + Val(ma.mh.wyy2)) / 2) - Math.Round(stritemsize.Height / 2, 0)
 
-                        iny.DrawString(ipi, fonts1, bt1, SF, PF)
+                        CanvasGraphics.DrawString(RoomLabelText, fonts1, bt1, SF, PF)
 
-                        iny.ScaleTransform(1.0!, -1.0!)
+                        CanvasGraphics.ScaleTransform(1.0!, -1.0!)
                     End If
                 ElseIf (ma.mh.WorkStyle = 4) Or (ma.mh.WorkStyle = 5) Then
                     bt1.Dispose()
@@ -281,12 +281,12 @@ check1:
 
                         bt1.Dispose()
                         bt1 = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
-                        stritemsize = ioc.MeasureString(ipi, fonts1, 3000, strFormat)
+                        stritemsize = ioc.MeasureString(RoomLabelText, fonts1, 3000, strFormat)
 
                         SF = Int((Val(ma.mh.wxx1) + Val(ma.mh.wxx2)) / 2) - Math.Round(stritemsize.Width / 2, 0)
                         PF = -Int((Val(ma.mh.wyy1) + Val(ma.mh.wyy2)) / 2) - Math.Round(stritemsize.Height / 2, 0)
 
-                        ioc.DrawString(ipi, fonts1, bt1, SF, PF)
+                        ioc.DrawString(RoomLabelText, fonts1, bt1, SF, PF)
 
                         ioc.ScaleTransform(1.0!, -1.0!)
 
@@ -296,17 +296,17 @@ check1:
                         bt1.Dispose()
                         bt1 = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
                         If kjhwk = 1 Then
-                            ipi = ma.ml.ouw()
+                            RoomLabelText = ma.ml.ouw()
                         Else
-                            ipi = ma.ml.oux() & ipi
+                            RoomLabelText = ma.ml.oux() & RoomLabelText
                         End If
-                        stritemsize = ioc.MeasureString(ipi, fonts1, 3000, strFormat)
+                        stritemsize = ioc.MeasureString(RoomLabelText, fonts1, 3000, strFormat)
 
                         SF = Int((Val(ma.mh.wxx1) + Val(ma.mh.wxx2)) / 2) - Math.Round(stritemsize.Width / 2, 0)
                         PF = -Int((Val(ma.mh.wyy1) + Val(ma.mh.wyy2)) / 2) - Math.Round(stritemsize.Height / 2, 0)
 
 
-                        ioc.DrawString(ipi, fonts1, bt1, SF, PF)
+                        ioc.DrawString(RoomLabelText, fonts1, bt1, SF, PF)
 
                         ioc.ScaleTransform(1.0!, -1.0!)
                     End If

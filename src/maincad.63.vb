@@ -2,11 +2,11 @@ Partial Public Class maincad
     Inherits Form
 
     ''' <summary>
-    ''' Hit-tests the click point (imq, imr) against the triangles of the current storey (Kaisu). On
+    ''' Hit-tests the click point (ClickX, ClickY) against the triangles of the current storey (Kaisu). On
     ''' a hit it stores the room name and attributes, sets SentakuKaku3Count, outlines or hands the
     ''' triangle on depending on WorkStyle, sets ina to 3 and SentakuZumiChk to True.
     ''' </summary>
-    Private Sub tiu()
+    Private Sub PickKaku3Triangle()
         '3角形の当たり判定
         Dim den, bnxg, bnyg, gx, gy, kax, kay, kbx, kby, r, r2 As Double
         Dim yy11, xx11, yy12, xx12 As Double
@@ -77,15 +77,15 @@ Partial Public Class maincad
                         ' and height matter, because the crossing below treats both lines as
                         ' unbounded and checks the point against the triangle edge only.
                         hanteix1 = 0 - 100000
-                        hanteiy1 = imr
+                        hanteiy1 = ClickY
                         hanteix2 = 0 + 100000
-                        hanteiy2 = imr
+                        hanteiy2 = ClickY
 
                         gx = hanteix2 - hanteix1
                         gy = hanteiy2 - hanteiy1
                         kax = -gy
                         kay = gx
-                        ' Because hanteiy1 = hanteiy2 = imr, this is -200000 * imr.
+                        ' Because hanteiy1 = hanteiy2 = ClickY, this is -200000 * ClickY.
                         r = hanteix1 * hanteiy2 - hanteix2 * hanteiy1
 
                         kosuu = 0
@@ -108,7 +108,7 @@ Partial Public Class maincad
 
                             ' This gives the crossing of the two lines, truncated toward zero to
                             ' 0.1, so 2.57 becomes 2.5 and -2.57 becomes -2.5. For an edge from
-                            ' (0,0) to (10,20) with imr = 5: r = -1000000 and den = 4000000, so x
+                            ' (0,0) to (10,20) with ClickY = 5: r = -1000000 and den = 4000000, so x
                             ' = 10 * 1000000 / 4000000 = 2.5 and y = 5.
                             ios(4) = Fix((kay * r2 - kby * r) / den * 10) / 10
                             iot(4) = Fix((kbx * r - kax * r2) / den * 10) / 10
@@ -177,9 +177,9 @@ Partial Public Class maincad
                             If kosuu = 2 Then
                                 ' The click is inside only if its x lies strictly between the two
                                 ' crossings, in either order. Two equal crossings never pass.
-                                If (hx(0) <= hx(1) And hx(0) < imq And imq < hx(1)) Then
+                                If (hx(0) <= hx(1) And hx(0) < ClickX And ClickX < hx(1)) Then
 
-                                ElseIf Not (hx(0) > hx(1) And hx(0) > imq And imq > hx(1)) Then
+                                ElseIf Not (hx(0) > hx(1) And hx(0) > ClickX And ClickX > hx(1)) Then
                                     GoTo nextsority
                                 End If
                                 ' For work styles 6 and 110 the triangle's rows stay in CadData
@@ -245,7 +245,7 @@ Partial Public Class maincad
                                     wpoint3(2) = New Point(Int(Val(ios(2))), Int(Val(iot(2))))
 
                                     points = wpoint3
-                                    iny.DrawPolygon(System.Drawing.Pens.White, points)
+                                    CanvasGraphics.DrawPolygon(System.Drawing.Pens.White, points)
                                 ElseIf mh.WorkStyle = 4 Or mh.WorkStyle = 5 Or
                                         mh.WorkStyle = 6 Or mh.WorkStyle = 110 Then
                                     ' Index 3 repeats vertex 0, so ino and inp hold the closed
@@ -262,9 +262,9 @@ Partial Public Class maincad
                                     mh.wyy1 = iot(0)
                                     mh.wxx2 = ios(1)
                                     mh.wyy2 = iot(1)
-                                    ' tpd runs after ino, inp and the wxx and wyy values are set
+                                    ' DrawSelectedKaku3Room runs after ino, inp and the wxx and wyy values are set
                                     ' from this triangle.
-                                    tpd()
+                                    DrawSelectedKaku3Room()
                                 End If
                                 ina = 3
                                 GoTo Exit3kaku
@@ -295,8 +295,8 @@ Exit3kaku:
     ''' it sets SentakuYukaGoseiCount, leaves that area's bounds in wxx1 through wyy2, and enables
     ''' attribute editing.
     ''' </summary>
-    Private Sub tiv()
-        tjc()
+    Private Sub PickYukaGoseiZone()
+        ClearSelectionMarks()
         Dim i, kkk, kosuuyuka As Integer
         Dim Cadnosyurui As String
         For kosuuyuka = 1 To mh.YukaGoseiCount
@@ -365,7 +365,7 @@ Exit3kaku:
                 ' This tests the bounding box, not the outline, and the edges are excluded. A
                 ' click in a gap of an L-shaped area still selects it. Areas are tried from 1
                 ' upward, and the first box containing the click wins.
-                If (mh.wxx1 < imq) And (imq < mh.wxx2) And (mh.wyy1 < imr) And (imr < mh.wyy2) Then
+                If (mh.wxx1 < ClickX) And (ClickX < mh.wxx2) And (mh.wyy1 < ClickY) And (ClickY < mh.wyy2) Then
                     mh.SentakuYukaGoseiCount = kosuuyuka
                     For i = 1 To mh.LineCount
                         If mh.WorkSentakuSyile = 11 And

@@ -3,10 +3,10 @@ Partial Public Class maincad
 
     ''' <summary>
     ''' Selects the first floor section on the current storey whose bounding box strictly contains
-    ''' the point (imq, imr), or clears the selection if none does.
+    ''' the point (ClickX, ClickY), or clears the selection if none does.
     ''' </summary>
-    Private Sub tiw()
-        tjc()
+    Private Sub PickYukaKukaku()
+        ClearSelectionMarks()
         Dim jidx As Integer
         ' Sections are numbered from 1. The lowest-numbered section whose box contains the point
         ' wins, so overlapping sections resolve to the lower index.
@@ -129,7 +129,7 @@ Partial Public Class maincad
             If itai <> 0 Then
                 ' Strict comparisons mean a point on the box edge is not inside. The test uses the
                 ' rectangle only, so a non-rectangular section also matches in its empty corners.
-                If ma.mh.wxx1 < imq And imq < ma.mh.wxx2 And ma.mh.wyy1 < imr And imr < ma.mh.wyy2 Then
+                If ma.mh.wxx1 < ClickX And ClickX < ma.mh.wxx2 And ma.mh.wyy1 < ClickY And ClickY < ma.mh.wyy2 Then
                     ma.mh.SentakuYukaKukakuCount = jidx
                     属性編集ToolStripMenuItem.Enabled = True
                     ma.mh.SentakuZumiChk = True

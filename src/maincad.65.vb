@@ -1,7 +1,7 @@
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
-    Private Sub tix()
+    Private Sub PickKaku4Room()
         Dim I As Integer
         Dim J As Integer
         Dim K As Integer
@@ -141,17 +141,17 @@ next1:                                              '次の線へ
                             mh.YukaZokuSei = mh.CadData(J, 15)
 
 
-                            ' The probe is a horizontal segment at cursor Y (imr) running from X
+                            ' The probe is a horizontal segment at cursor Y (ClickY) running from X
                             ' -100000 to 100000. Despite their names, mx_ and Mn_ hold its X ends
                             ' and Mx and My hold its Y ends.
                             mx_ = -100000
-                            Mx = imr    'mainの変数　カーソル点Y
+                            Mx = ClickY    'mainの変数　カーソル点Y
                             Mn_ = 100000
-                            My = imr    'mainの変数　カーソル点Y
+                            My = ClickY    'mainの変数　カーソル点Y
 
                             ' With these values dx1 = 200000 and dy1 = 0, so A1 = 0, B1 = 200000
-                            ' and C1 = -200000 * imr. The line A1*x + B1*y + C1 = 0 is therefore y
-                            ' = imr.
+                            ' and C1 = -200000 * ClickY. The line A1*x + B1*y + C1 = 0 is therefore y
+                            ' = ClickY.
                             dx1 = Mn_ - mx_
                             dy1 = My - Mx
                             A1 = -dy1
@@ -180,7 +180,7 @@ next1:                                              '次の線へ
 
                                     ' The crossing comes from Cramer's rule and is truncated
                                     ' toward zero to one decimal, so 123.47 becomes 123.4 and
-                                    ' -123.47 becomes -123.4. On a vertical edge, PY(5) is imr
+                                    ' -123.47 becomes -123.4. On a vertical edge, PY(5) is ClickY
                                     ' truncated the same way.
                                     PX(5) = Fix((B1 * C2 - B2 * C1) / sx * 10) / 10
                                     PY(5) = Fix((A2 * C1 - A1 * C2) / sx * 10) / 10
@@ -232,11 +232,11 @@ a:
                                     TY1(I) = PY(5)
                                     I = I + 1
                                     If I = 2 Then
-                                        ' The cursor X (imq) must lie strictly between the two
+                                        ' The cursor X (ClickX) must lie strictly between the two
                                         ' crossings. A cursor exactly on either crossing leaves
                                         ' this rectangle and moves on to the next lower K.
-                                        If TX1(0) <= TX1(1) And TX1(0) < imq And imq < TX1(1) Then
-                                        ElseIf TX1(0) > TX1(1) And TX1(0) > imq And imq > TX1(1) Then
+                                        If TX1(0) <= TX1(1) And TX1(0) < ClickX And ClickX < TX1(1) Then
+                                        ElseIf TX1(0) > TX1(1) And TX1(0) > ClickX And ClickX > TX1(1) Then
                                         Else
                                             ' ennext1 sits just before Next K, so this abandons
                                             ' the remaining lines of this rectangle.
@@ -308,7 +308,7 @@ a:
 
                                             'とりあえず他の　内容は処理せず　枠の線のみ　※KTrackに指示点を送れば　印は追加する
                                             '白で上書きする。
-                                            iny.DrawPolygon(Pens.White, MousePoly)   '一度白で上書き
+                                            CanvasGraphics.DrawPolygon(Pens.White, MousePoly)   '一度白で上書き
 
 
                                             '部屋を選択済みに更新（壁と同じ）
@@ -341,18 +341,18 @@ a:
                                                 If mh.WorkStyle = 4 Or mh.WorkStyle = 5 Or mh.WorkStyle = 6 Then
                                                     myPen.Dispose() : myPen = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
                                                     myBrush.Dispose() : myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 204, 255))) '色
-                                                    iny.FillPolygon(myBrush, MousePoly, System.Drawing.Drawing2D.FillMode.Winding)
-                                                    iny.DrawPolygon(myPen, MousePoly)
+                                                    CanvasGraphics.FillPolygon(myBrush, MousePoly, System.Drawing.Drawing2D.FillMode.Winding)
+                                                    CanvasGraphics.DrawPolygon(myPen, MousePoly)
 
                                                     ' These exits come before ScaleTransform, so every
                                                     ' path that flips the Y axis also flips it back.
                                                     If 部屋名表示ToolStripMenuItem.Checked = False Then GoTo next2
                                                     If mh.SitumeiHyoji = 1 Then GoTo next2  '部屋名を表示しない時（pp = 0:1を表示する時)
-                                                    If ipi = ml.kfb() Then GoTo next2
+                                                    If RoomLabelText = ml.kfb() Then GoTo next2
                                                     ' The Y axis is flipped so the text draws upright.
                                                     ' The second ScaleTransform(1, -1) cancels this one,
                                                     ' since two -1 scales multiply to 1.
-                                                    iny.ScaleTransform(1, -1)
+                                                    CanvasGraphics.ScaleTransform(1, -1)
                                                     myBrush.Dispose() : myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))  '文字色
 
                                                     sizeF = ioc.MeasureString(mh.Situmei, myFont, 3000, sf)
@@ -363,8 +363,8 @@ a:
                                                     x = (PX(0) + PX(2)) / 2 - sizeF.Width / 2
                                                     y = -((PY(0) + PY(2)) / 2) - sizeF.Height / 2
                                                     '不透明な設定の物に合わせてモードを変える
-                                                    iny.DrawString(mh.Situmei, myFont, myBrush, x, y)
-                                                    iny.ScaleTransform(1, -1)
+                                                    CanvasGraphics.DrawString(mh.Situmei, myFont, myBrush, x, y)
+                                                    CanvasGraphics.ScaleTransform(1, -1)
                                                     GoTo next2
                                                 Else
                                                     ' 塗床及び部屋名従来方法
@@ -384,24 +384,24 @@ a:
                                                                 myBrush.Dispose() : myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(245, 255, 255))) '部屋色
                                                             End If
                                                         End If
-                                                        iny.FillPolygon(myBrush, MousePoly, System.Drawing.Drawing2D.FillMode.Winding)
+                                                        CanvasGraphics.FillPolygon(myBrush, MousePoly, System.Drawing.Drawing2D.FillMode.Winding)
                                                     End If
 
                                                     myPen.Dispose() : myPen = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
-                                                    iny.DrawPolygon(myPen, MousePoly)
+                                                    CanvasGraphics.DrawPolygon(myPen, MousePoly)
 
 
                                                     If 部屋名表示ToolStripMenuItem.Checked = False Then GoTo next2
                                                     If mh.SitumeiHyoji = 1 Then GoTo next2  '部屋名を表示しない時（pp = 0:1を表示する時)
-                                                    If ipi = ml.kfb() Then GoTo next2
-                                                    iny.ScaleTransform(1, -1)
+                                                    If RoomLabelText = ml.kfb() Then GoTo next2
+                                                    CanvasGraphics.ScaleTransform(1, -1)
                                                     myBrush.Dispose() : myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))  '部屋名称文字色
-                                                    sizeF = iny.MeasureString(mh.Situmei, myFont, 3000, sf)
+                                                    sizeF = CanvasGraphics.MeasureString(mh.Situmei, myFont, 3000, sf)
                                                     x = (PX(0) + PX(2)) / 2 - sizeF.Width / 2
                                                     y = -((PY(0) + PY(2)) / 2) - sizeF.Height / 2
                                                     '不透明な設定の物に合わせてモードを変える
-                                                    iny.DrawString(mh.Situmei, myFont, myBrush, x, y)
-                                                    iny.ScaleTransform(1, -1)
+                                                    CanvasGraphics.DrawString(mh.Situmei, myFont, myBrush, x, y)
+                                                    CanvasGraphics.ScaleTransform(1, -1)
 
                                                 End If
 
@@ -421,8 +421,8 @@ a:
                                                 If mh.WorkStyle = 4 Or mh.WorkStyle = 5 Or mh.WorkStyle = 6 Then
                                                     myPen.Dispose() : myPen = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
                                                     myBrush.Dispose() : myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 204, 255))) '色
-                                                    iny.FillPolygon(myBrush, MousePoly, System.Drawing.Drawing2D.FillMode.Winding)
-                                                    iny.DrawPolygon(myPen, MousePoly)
+                                                    CanvasGraphics.FillPolygon(myBrush, MousePoly, System.Drawing.Drawing2D.FillMode.Winding)
+                                                    CanvasGraphics.DrawPolygon(myPen, MousePoly)
                                                 Else
 
 
@@ -438,17 +438,17 @@ a:
                                                                 myBrush.Dispose() : myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(245, 255, 255))) '部屋色
                                                             End If
                                                         End If
-                                                        iny.FillPolygon(myBrush, MousePoly, System.Drawing.Drawing2D.FillMode.Winding)
+                                                        CanvasGraphics.FillPolygon(myBrush, MousePoly, System.Drawing.Drawing2D.FillMode.Winding)
                                                     End If
 
                                                     myPen.Dispose() : myPen = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
-                                                    iny.DrawPolygon(myPen, MousePoly)
+                                                    CanvasGraphics.DrawPolygon(myPen, MousePoly)
 
 
                                                 End If
                                                 ' Unlike kinds 2 and 21, the ceiling label is drawn
                                                 ' whatever 部屋名表示 and SitumeiHyoji say.
-                                                iny.ScaleTransform(1, -1)
+                                                CanvasGraphics.ScaleTransform(1, -1)
                                                 myBrush.Dispose() : myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))  '部屋名称文字色
                                                 ' mh.Situmei itself is overwritten: class 1 replaces
                                                 ' it and other classes get a prefix. After this call
@@ -460,12 +460,12 @@ a:
                                                     mh.Situmei = ml.oux() & mh.Situmei
                                                 End If
 
-                                                sizeF = iny.MeasureString(mh.Situmei, myFont, 3000, sf)
+                                                sizeF = CanvasGraphics.MeasureString(mh.Situmei, myFont, 3000, sf)
                                                 x = (PX(0) + PX(2)) / 2 - sizeF.Width / 2
                                                 y = -((PY(0) + PY(2)) / 2) - sizeF.Height / 2
                                                 '不透明な設定の物に合わせてモードを変える
-                                                iny.DrawString(mh.Situmei, myFont, myBrush, x, y)
-                                                iny.ScaleTransform(1, -1)
+                                                CanvasGraphics.DrawString(mh.Situmei, myFont, myBrush, x, y)
+                                                CanvasGraphics.ScaleTransform(1, -1)
                                             ElseIf klThinCeilKind = 21 Then
 
                                                 '部屋を1pあげて　三角と天井の頂点を取得
@@ -479,8 +479,8 @@ a:
                                                 If mh.WorkStyle = 4 Or mh.WorkStyle = 5 Or mh.WorkStyle = 6 Then
                                                     myPen.Dispose() : myPen = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
                                                     myBrush.Dispose() : myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 204, 255))) '色
-                                                    iny.FillPolygon(myBrush, MousePoly, System.Drawing.Drawing2D.FillMode.Winding)
-                                                    iny.DrawPolygon(myPen, MousePoly)
+                                                    CanvasGraphics.FillPolygon(myBrush, MousePoly, System.Drawing.Drawing2D.FillMode.Winding)
+                                                    CanvasGraphics.DrawPolygon(myPen, MousePoly)
                                                 Else
 
                                                     ' 塗床及び部屋名従来方法
@@ -495,11 +495,11 @@ a:
                                                                 myBrush.Dispose() : myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(245, 255, 255))) '部屋色
                                                             End If
                                                         End If
-                                                        iny.FillPolygon(myBrush, MousePoly, System.Drawing.Drawing2D.FillMode.Winding)
+                                                        CanvasGraphics.FillPolygon(myBrush, MousePoly, System.Drawing.Drawing2D.FillMode.Winding)
                                                     End If
 
                                                     myPen.Dispose() : myPen = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
-                                                    iny.DrawPolygon(myPen, MousePoly)
+                                                    CanvasGraphics.DrawPolygon(myPen, MousePoly)
                                                 End If
 
                                                 If 部屋名表示ToolStripMenuItem.Checked = False Then GoTo next2
@@ -509,16 +509,16 @@ a:
                                                 ' back to mh.Situmei.
                                                 If mh.Situmei = ml.Γ() Or mh.Situmei = ml.ҹ() Then
 
-                                                    iny.ScaleTransform(1, -1)
+                                                    CanvasGraphics.ScaleTransform(1, -1)
                                                     myBrush.Dispose() : myBrush = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))  '文字色
                                                     mh.Situmei = ml.ҹ()
 
-                                                    sizeF = iny.MeasureString(mh.Situmei, myFont, 3000, sf)
+                                                    sizeF = CanvasGraphics.MeasureString(mh.Situmei, myFont, 3000, sf)
                                                     x = (PX(0) + PX(2)) / 2 - sizeF.Width / 2
                                                     y = -((PY(0) + PY(2)) / 2) - sizeF.Height / 2
                                                     '不透明な設定の物に合わせてモードを変える
-                                                    iny.DrawString(mh.Situmei, myFont, myBrush, x, y)
-                                                    iny.ScaleTransform(1, -1)
+                                                    CanvasGraphics.DrawString(mh.Situmei, myFont, myBrush, x, y)
+                                                    CanvasGraphics.ScaleTransform(1, -1)
                                                 End If
                                             End If
                                         End If

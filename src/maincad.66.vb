@@ -1,14 +1,14 @@
 Partial Public Class maincad
     Inherits Form
 
-    Dim ioe As Integer
+    Dim BoardPlanWidth As Integer
 
     ''' <summary>
-    ''' Hit-tests the clicked point (imq, imr) against the shapes of the current storey (Kaisu).
+    ''' Hit-tests the clicked point (ClickX, ClickY) against the shapes of the current storey (Kaisu).
     ''' WorkSentakuSyile picks the shape set. A ray is cast from the click toward x = 100000, and
     ''' its crossings with each closed outline are counted; an odd count means the click is inside.
     ''' </summary>
-    Private Sub tiy()
+    Private Sub PickClosedShapeByRay()
 
         Dim i As Integer, j As Integer, k As Integer, ns As Integer
         Dim zz As Double, zzx As Double, zzy As Double, rr As Double, minrr As Double
@@ -45,9 +45,9 @@ Partial Public Class maincad
         Dim nn1 As Integer
         Dim nn2 As Integer
 
-        ioe = Int(main_bord.Width / ma.mh.scaleFactor)
-        nn1 = Int(-ioe / 2 - ioe * ma.mh.GentenX)
-        nn2 = Int(ioe / 2 - ioe * ma.mh.GentenX)
+        BoardPlanWidth = Int(main_bord.Width / ma.mh.scaleFactor)
+        nn1 = Int(-BoardPlanWidth / 2 - BoardPlanWidth * ma.mh.GentenX)
+        nn2 = Int(BoardPlanWidth / 2 - BoardPlanWidth * ma.mh.GentenX)
 
         ketten_x1 = 0
         ketten_x2 = 0
@@ -82,10 +82,10 @@ Partial Public Class maincad
 
                     ' The ray runs horizontally right from the click, so crossings at x of 100000
                     ' or more are never counted.
-                    ketten_x1 = imq
-                    ketten_y1 = imr
+                    ketten_x1 = ClickX
+                    ketten_y1 = ClickY
                     ketten_x2 = 100000
-                    ketten_y2 = imr
+                    ketten_y2 = ClickY
 
                     jjx = ketten_x2 - ketten_x1
                     jjy = ketten_y2 - ketten_y1
@@ -160,7 +160,7 @@ loop2:
                         Or tensu = 11 Or tensu = 13 Or tensu = 15 Or tensu = 17 Or tensu = 19 Then
                         ' Only the first shape found inside is kept; later overlapping shapes are
                         ' not tested.
-                        imv = ns
+                        PickedCadRow = ns
 
                         Exit For
                     End If
@@ -192,10 +192,10 @@ loop2:
                     iot(j) = iot(0)
 
 
-                    ketten_x1 = imq
-                    ketten_y1 = imr
+                    ketten_x1 = ClickX
+                    ketten_y1 = ClickY
                     ketten_x2 = 100000
-                    ketten_y2 = imr
+                    ketten_y2 = ClickY
 
                     jjx = ketten_x2 - ketten_x1
                     jjy = ketten_y2 - ketten_y1
@@ -254,7 +254,7 @@ loop12:
                     If tensu = 1 Or tensu = 3 Or tensu = 5 Or tensu = 7 Or tensu = 9 _
                     Or tensu = 11 Or tensu = 13 Or tensu = 15 Or tensu = 17 Or tensu = 19 Then
 
-                        imv = ns
+                        PickedCadRow = ns
                         Exit For
                     End If
 
@@ -292,10 +292,10 @@ loop12:
                     ma.mh.wxx2 = ios(1)
                     ma.mh.wyy2 = iot(1)
 
-                    ketten_x1 = imq
-                    ketten_y1 = imr
+                    ketten_x1 = ClickX
+                    ketten_y1 = ClickY
                     ketten_x2 = 100000
-                    ketten_y2 = imr
+                    ketten_y2 = ClickY
 
                     jjx = ketten_x2 - ketten_x1
                     jjy = ketten_y2 - ketten_y1
@@ -354,7 +354,7 @@ loop4:
                     If tensu = 1 Or tensu = 3 Or tensu = 5 Or tensu = 7 Or tensu = 9 _
                     Or tensu = 11 Or tensu = 13 Or tensu = 15 Or tensu = 17 Or tensu = 19 Then
 
-                        imv = ns
+                        PickedCadRow = ns
                         ma.mh.SentakuTakakuYukaCount = i
                         ' SentakuTakakuYukaCount is set only on a hit, so a miss leaves any
                         ' earlier selection in place for the block below.
@@ -367,7 +367,7 @@ loop4:
 
             ' In work styles 4 and 5 the selected floor's rows are moved into imz from row 1.
             ' Zeroing the whole row, including type column 0, stops the gather loops above from
-            ' matching it. ina is left as the number of rows moved before thv runs.
+            ' matching it. ina is left as the number of rows moved before DrawSelectedTakakuYuka runs.
             If (ma.mh.WorkStyle = 4 Or ma.mh.WorkStyle = 5) And ma.mh.SentakuTakakuYukaCount > 0 Then
 
                 j = 0
@@ -387,7 +387,7 @@ loop4:
                 ina = j
 
 
-                Call thv()
+                Call DrawSelectedTakakuYuka()
 
             End If
 
@@ -413,10 +413,10 @@ loop4:
                     ios(j) = ios(0)
                     iot(j) = iot(0)
 
-                    ketten_x1 = imq
-                    ketten_y1 = imr
+                    ketten_x1 = ClickX
+                    ketten_y1 = ClickY
                     ketten_x2 = 100000
-                    ketten_y2 = imr
+                    ketten_y2 = ClickY
 
                     jjx = ketten_x2 - ketten_x1
                     jjy = ketten_y2 - ketten_y1
@@ -474,7 +474,7 @@ loop6:
                     If tensu = 1 Or tensu = 3 Or tensu = 5 Or tensu = 7 Or tensu = 9 _
                     Or tensu = 11 Or tensu = 13 Or tensu = 15 Or tensu = 17 Or tensu = 19 Then
 
-                        imv = i
+                        PickedCadRow = i
 
                         Exit For
                     End If
@@ -503,10 +503,10 @@ loop6:
                     ios(j) = ios(0)
                     iot(j) = iot(0)
 
-                    ketten_x1 = imq
-                    ketten_y1 = imr
+                    ketten_x1 = ClickX
+                    ketten_y1 = ClickY
                     ketten_x2 = 100000
-                    ketten_y2 = imr
+                    ketten_y2 = ClickY
 
                     jjx = ketten_x2 - ketten_x1
                     jjy = ketten_y2 - ketten_y1
@@ -581,10 +581,10 @@ loop16:
 
     ''' <summary>
     ''' Picks the first type 7 line on the current storey whose box, padded by 60, strictly contains
-    ''' the click. The line is moved into imz row 1 and its CadData row is zeroed, then tll runs.
+    ''' the click. The line is moved into imz row 1 and its CadData row is zeroed, then CompactDrawingTables runs.
     ''' With no match, ina is set to 0 and a beep sounds.
     ''' </summary>
-    Private Sub tiz()
+    Private Sub DeleteBeamLine()
 
 
         Dim aa As Integer, bb As Integer
@@ -618,12 +618,12 @@ loop16:
                 End If
 
                 ' The comparisons are strict, so a click exactly on the padded edge is not a pick.
-                If axx1 < imq And imq < axx2 _
-                    And ayy1 < imr And imr < ayy2 Then
+                If axx1 < ClickX And ClickX < axx2 _
+                    And ayy1 < ClickY And ClickY < ayy2 Then
 
                     ' Zeroing all 16 columns sets type column 0 to 0, so the line no longer
                     ' matches type 7 on later scans. TansenSakujoChk and ina = 1 are set before
-                    ' tll runs.
+                    ' CompactDrawingTables runs.
                     For bb = 0 To 15
                         imz(1, bb) = ma.mh.CadData(aa, bb)
                         ma.mh.CadData(aa, bb) = 0
@@ -632,7 +632,7 @@ loop16:
                     ma.mh.TansenSakujoChk = True
 
                     ina = 1
-                    tll()
+                    CompactDrawingTables()
                     Exit Sub
                 End If
             End If

@@ -12,7 +12,7 @@ Partial Public Class maincad
     ''' Handles one pick: finds the picked line or brace, marks it, and with Shift in style 6 flips
     ''' its member orientation instead. Exits at once when no lines exist.
     ''' </summary>
-    Private Sub tja()
+    Private Sub PickLineOrHiuti()
         Dim ii As Integer
         Dim ik As Integer
         Dim ib1, ib2 As Integer
@@ -31,35 +31,35 @@ Partial Public Class maincad
 
         Call GamenSaihyoji() '再描画
 
-        Call tjc() '選定された線分・筋番号の抽出(1火打検出)
+        Call ClearSelectionMarks() '選定された線分・筋番号の抽出(1火打検出)
 
-        ' For brace modes in style 110, imv is zeroed so whatever tjc found is dropped and only
-        ' tiy below decides.
+        ' For brace modes in style 110, PickedCadRow is zeroed so whatever ClearSelectionMarks found is dropped and only
+        ' PickClosedShapeByRay below decides.
         If (mh.WorkSentakuSyile = 8 Or mh.WorkSentakuSyile = 11 Or mh.WorkSentakuSyile = 12) And mh.WorkStyle = 110 Then
-            imv = 0
+            PickedCadRow = 0
         Else
-            Call tkv() '構面なし
+            Call PickNearestElement() '構面なし
         End If
 
-        If imv = 0 And (mh.WorkSentakuSyile = 8 Or mh.WorkSentakuSyile = 11) Then
-            Call tiy() '火打ち検出---------------------------
-            If imv = 0 Then
+        If PickedCadRow = 0 And (mh.WorkSentakuSyile = 8 Or mh.WorkSentakuSyile = 11) Then
+            Call PickClosedShapeByRay() '火打ち検出---------------------------
+            If PickedCadRow = 0 Then
                 If mh.ZokuseiHensyuFormChk Then
                     My.Forms.zokuseihensyu.Group水平構面.Enabled = False
                     My.Forms.zokuseihensyu.Group火打梁.Enabled = False
                 End If
             End If
-        ElseIf imv = 0 And mh.WorkSentakuSyile = 12 And mh.WorkStyle = 110 Then '2012/9/29
+        ElseIf PickedCadRow = 0 And mh.WorkSentakuSyile = 12 And mh.WorkStyle = 110 Then '2012/9/29
 
             '↓2012/2/5 追加
 
             ipj = 1
-            Call tiy() '火打ち検出---------------------------
-            If imv > 0 Then
+            Call PickClosedShapeByRay() '火打ち検出---------------------------
+            If PickedCadRow > 0 Then
                 For ii = 0 To mh.MensekiCount - 1
                     ' Only candidates on the current floor (column 0 = Kaisu) get column 9 = 5,
                     ' which is drawn before the question so the user sees what is asked about.
-                    If (mh.MensekiData(ii, 8) = imv) And (mh.MensekiData(ii, 0) = mh.Kaisu) Then
+                    If (mh.MensekiData(ii, 8) = PickedCadRow) And (mh.MensekiData(ii, 0) = mh.Kaisu) Then
                         mh.MensekiData(ii, 9) = 5
                     End If
                 Next ii
@@ -73,7 +73,7 @@ Partial Public Class maincad
                         ' routine returns.
                         mh.SentakuZumiChk = True
 
-                        imv = 0
+                        PickedCadRow = 0
 
                         Exit Sub
 
@@ -81,7 +81,7 @@ Partial Public Class maincad
                     Case System.Windows.Forms.DialogResult.No
 
                         For ib1 = 0 To mh.MensekiCount - 1
-                            If mh.MensekiData(ib1, 8) = imv Then
+                            If mh.MensekiData(ib1, 8) = PickedCadRow Then
                                 ' Column 9 goes back to 1 for every entry of the rejected brace,
                                 ' clearing the mark set above.
                                 mh.MensekiData(ib1, 9) = 1
@@ -90,26 +90,26 @@ Partial Public Class maincad
 
                         Call GamenSaihyoji() '再描画
 
-                        ' ipj is passed to tiy as imv + 1, past the rejected candidate. Only one
+                        ' ipj is passed to PickClosedShapeByRay as PickedCadRow + 1, past the rejected candidate. Only one
                         ' further candidate is offered.
-                        ipj = imv + 1
+                        ipj = PickedCadRow + 1
 
-                        Call tiy() '火打ち検出---------------------------
+                        Call PickClosedShapeByRay() '火打ち検出---------------------------
 
-                        If imv > 0 Then
+                        If PickedCadRow > 0 Then
                             For ib2 = 0 To mh.MensekiCount - 1
-                                If mh.MensekiData(ib2, 8) = imv Then
+                                If mh.MensekiData(ib2, 8) = PickedCadRow Then
                                     mh.MensekiData(ib2, 9) = 5
                                 End If
                             Next ib2
                             Call GamenSaihyoji() '再描画
                             If MessageBox.Show(ml.µª, ml.kfm, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
                                 mh.SentakuZumiChk = True
-                                imv = 0
+                                PickedCadRow = 0
                                 Exit Sub
                             Else
                                 For i0 = 0 To mh.MensekiCount - 1
-                                    If mh.MensekiData(i0, 8) = imv Then
+                                    If mh.MensekiData(i0, 8) = PickedCadRow Then
                                         mh.MensekiData(i0, 9) = 1
                                     End If
                                 Next i0
@@ -117,18 +117,18 @@ Partial Public Class maincad
                         Else
                             Console.Beep()
                         End If
-                        imv = 0
+                        PickedCadRow = 0
                         Call GamenSaihyoji() '再描画
                         Exit Sub
 
                     Case Else
                         ' Cancel or closing the box clears the mark and selects nothing.
                         For i1 = 0 To mh.MensekiCount - 1
-                            If mh.MensekiData(i1, 8) = imv Then
+                            If mh.MensekiData(i1, 8) = PickedCadRow Then
                                 mh.MensekiData(i1, 9) = 1
                             End If
                         Next i1
-                        imv = 0
+                        PickedCadRow = 0
                         Call GamenSaihyoji() '再描画
                         Exit Sub
                 End Select
@@ -138,25 +138,25 @@ Partial Public Class maincad
             End If
             '↑2012/2/5 追加
 
-        ElseIf imv = 0 And mh.WorkSentakuSyile = 12 And mh.WorkStyle = 6 Then '水勝ちミス修正2015/6/15
+        ElseIf PickedCadRow = 0 And mh.WorkSentakuSyile = 12 And mh.WorkStyle = 6 Then '水勝ちミス修正2015/6/15
             Console.Beep()
             Exit Sub
         End If
 
 
-        If imv = 0 And (mh.WorkSentakuSyile = 1 Or mh.WorkSentakuSyile = 8 Or mh.WorkSentakuSyile = 9 Or mh.WorkSentakuSyile = 11 Or mh.WorkSentakuSyile = 12) Then
+        If PickedCadRow = 0 And (mh.WorkSentakuSyile = 1 Or mh.WorkSentakuSyile = 8 Or mh.WorkSentakuSyile = 9 Or mh.WorkSentakuSyile = 11 Or mh.WorkSentakuSyile = 12) Then
             Console.Beep()
         End If
 
 
-        If imv > 0 Then
+        If PickedCadRow > 0 Then
             ' Wall modes mark a line (column 7 = 5) only when column 0 is 1. Any other line ends
             ' the routine with nothing selected.
             If mh.WorkSentakuSyile = 0 Or mh.WorkSentakuSyile = 12 Then '壁タイプの場合
 
-                If (mh.CadData(imv, 0) = 1) Then '壁なし
+                If (mh.CadData(PickedCadRow, 0) = 1) Then '壁なし
 
-                    mh.CadData(imv, 7) = 5
+                    mh.CadData(PickedCadRow, 7) = 5
 
                 Else
 
@@ -177,7 +177,7 @@ Partial Public Class maincad
 
                 Else
 
-                    mh.CadData(imv, 7) = 5
+                    mh.CadData(PickedCadRow, 7) = 5
 
                 End If
 
@@ -185,7 +185,7 @@ Partial Public Class maincad
 
             If mh.WorkStyle = 6 Then
 
-                mh.WWorkLine = imv
+                mh.WWorkLine = PickedCadRow
 
                 ' Endpoints are put in ascending order for axis-aligned lines, e.g. (5,10)-(5,2)
                 ' gives WWyy1 = 2, WWyy2 = 10. Diagonal lines keep their drawn order.
@@ -295,11 +295,11 @@ Partial Public Class maincad
                 End If
             End If
 
-            ipj = imv
+            ipj = PickedCadRow
 
-            ' Brace modes hand over to tjb, which does the redraw path for them.
+            ' Brace modes hand over to DrawKabeRecordLabel, which does the redraw path for them.
             If mh.WorkSentakuSyile = 8 Or mh.WorkSentakuSyile = 11 Then ' 2011/1/26 追加
-                Call tjb() '選択撤回線分摘出
+                Call DrawKabeRecordLabel() '選択撤回線分摘出
             Else
                 Call GamenSaihyoji() '再描画
             End If
@@ -308,16 +308,16 @@ Partial Public Class maincad
             属性編集ToolStripMenuItem.Enabled = True
 
             mh.SentakuZumiChk = True
-            imv = 0
+            PickedCadRow = 0
 
 
         Else
 
-            ' When nothing was found, brace modes 8 and 11 fall back to tiw and tiv.
+            ' When nothing was found, brace modes 8 and 11 fall back to PickYukaKukaku and PickYukaGoseiZone.
             If mh.WorkSentakuSyile = 8 Then
-                Call tiw()
+                Call PickYukaKukaku()
             ElseIf mh.WorkSentakuSyile = 11 Then
-                Call tiv()
+                Call PickYukaGoseiZone()
             End If
 
         End If

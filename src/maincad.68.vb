@@ -5,11 +5,11 @@ Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Draws one CadData record, ipj, onto iny. Column 0 selects the kind: 41, 12, 13, 14, 1, 4, or
+    ''' Draws one CadData record, ipj, onto CanvasGraphics. Column 0 selects the kind: 41, 12, 13, 14, 1, 4, or
     ''' anything else as a plain line. Walls that fail the length, joined-wall or opening checks
     ''' leave with Exit Sub before any label is drawn.
     ''' </summary>
-    Private Sub tjb()
+    Private Sub DrawKabeRecordLabel()
         '壁打ち文字描画サブ
 
         Dim wcx As Double
@@ -39,9 +39,9 @@ Partial Public Class maincad
             Next
 
             If mh.CadData(ipj, 1) = mh.CadData(ipj, 3) Then ' X軸線が同じ（ｙのみ）
-                iny.DrawLine(Pn, Sx(1) + 80, Sx(2), Sx(3) + 80, Sx(4))
+                CanvasGraphics.DrawLine(Pn, Sx(1) + 80, Sx(2), Sx(3) + 80, Sx(4))
             ElseIf mh.CadData(ipj, 2) = mh.CadData(ipj, 4) Then ' Y軸線が同じ（Xのみ）
-                iny.DrawLine(Pn, Sx(1), Sx(2) - 80, Sx(3), Sx(4) - 80)
+                CanvasGraphics.DrawLine(Pn, Sx(1), Sx(2) - 80, Sx(3), Sx(4) - 80)
             Else
                 Dim vx1
                 Dim vy1
@@ -55,12 +55,12 @@ Partial Public Class maincad
                 ' perpendicular to the wall and 80 long.
                 Sx(5) = vx1 * wcx ' 傾きに沿った
                 Sx(6) = vy1 * wcx ' Ｘ／Ｙの変化値
-                iny.DrawLine(Pn, Sx(1) - Sx(6), Sx(2) + Sx(5), Sx(3) - Sx(6), Sx(4) + Sx(5))
+                CanvasGraphics.DrawLine(Pn, Sx(1) - Sx(6), Sx(2) + Sx(5), Sx(3) - Sx(6), Sx(4) + Sx(5))
             End If
 
             ' A filled 160 square is centred on each end of the line.
-            iny.FillRectangle(FS, Sx(1) - 80, Sx(2) - 80, 160, 160)
-            iny.FillRectangle(FS, Sx(3) - 80, Sx(4) - 80, 160, 160)
+            CanvasGraphics.FillRectangle(FS, Sx(1) - 80, Sx(2) - 80, 160, 160)
+            CanvasGraphics.FillRectangle(FS, Sx(3) - 80, Sx(4) - 80, 160, 160)
 
             Pn.DashStyle = Drawing2D.DashStyle.Solid
 
@@ -121,7 +121,7 @@ JUChk1:
             ' The flip keeps text upright, so every y given to DrawString below is negated. Every
             ' Exit Sub comes before this point, so the flip back at the end always runs and the
             ' transform stays balanced.
-            iny.ScaleTransform(1, -1)     ' 図面反転
+            CanvasGraphics.ScaleTransform(1, -1)     ' 図面反転
 
             ' Only the listed column 10 codes give a prefix. Any other code leaves the label
             ' starting empty.
@@ -146,13 +146,13 @@ JUChk1:
             End If
 
             ' The size is measured first so the label can be centred. 3000 caps the layout width.
-            Dim FontBox As System.Drawing.SizeF = iny.MeasureString(KAsb, Ft, 3000, Ns)
+            Dim FontBox As System.Drawing.SizeF = CanvasGraphics.MeasureString(KAsb, Ft, 3000, Ns)
 
             If mh.CadData(ipj, 2) = mh.CadData(ipj, 4) Then
 
                 mx1 = (Val(mh.CadData(ipj, 1)) + Val(mh.CadData(ipj, 3))) / 2 - FontBox.Width / 2
                 my1 = -Val(mh.CadData(ipj, 4)) + 100
-                iny.DrawString(KAsb, Ft, FS, mx1, my1)
+                CanvasGraphics.DrawString(KAsb, Ft, FS, mx1, my1)
 
             ElseIf mh.CadData(ipj, 1) = mh.CadData(ipj, 3) Then
 
@@ -161,15 +161,15 @@ JUChk1:
                     my1 = -((Val(mh.CadData(ipj, 2)) + Val(mh.CadData(ipj, 4))) / 2)
                     ' Translate, then rotate; undo them in the reverse order so the transform
                     ' returns to what it was.
-                    iny.TranslateTransform(mx1, my1)        '図形の移動
-                    iny.RotateTransform(-90)
-                    iny.DrawString(KAsb, Ft, FS, -(FontBox.Width / 2), 100)
-                    iny.RotateTransform(90)
-                    iny.TranslateTransform(-mx1, -my1)        '図形の移動（元に戻す）
+                    CanvasGraphics.TranslateTransform(mx1, my1)        '図形の移動
+                    CanvasGraphics.RotateTransform(-90)
+                    CanvasGraphics.DrawString(KAsb, Ft, FS, -(FontBox.Width / 2), 100)
+                    CanvasGraphics.RotateTransform(90)
+                    CanvasGraphics.TranslateTransform(-mx1, -my1)        '図形の移動（元に戻す）
                 Else
                     mx1 = Int(Val(mh.CadData(ipj, 3)) + 100)
                     my1 = -Int((Val(mh.CadData(ipj, 2)) + Val(mh.CadData(ipj, 4))) / 2) - Math.Round(FontBox.Height / 2, 0)
-                    iny.DrawString(KAsb, Ft, FS, mx1, my1)
+                    CanvasGraphics.DrawString(KAsb, Ft, FS, mx1, my1)
                 End If
 
             Else
@@ -188,13 +188,13 @@ JUChk1:
                     If CT < -45 And CT > -90 Then CT = 180 + CT
                     mx1 = ((Val(mh.CadData(ipj, 1)) + Val(mh.CadData(ipj, 3))) / 2)
                     my1 = -((Val(mh.CadData(ipj, 2)) + Val(mh.CadData(ipj, 4))) / 2)
-                    iny.TranslateTransform(mx1, my1)        '図形の移動
-                    iny.RotateTransform(-CT)
-                    iny.DrawString(KAsb, Ft, FS, -(FontBox.Width / 2), 100)
+                    CanvasGraphics.TranslateTransform(mx1, my1)        '図形の移動
+                    CanvasGraphics.RotateTransform(-CT)
+                    CanvasGraphics.DrawString(KAsb, Ft, FS, -(FontBox.Width / 2), 100)
                     ' Rotate back before translating back; the reverse order restores the
                     ' transform.
-                    iny.RotateTransform(CT)
-                    iny.TranslateTransform(-mx1, -my1)        '図形の移動（元に戻す）
+                    CanvasGraphics.RotateTransform(CT)
+                    CanvasGraphics.TranslateTransform(-mx1, -my1)        '図形の移動（元に戻す）
                 Else
                     ' With slanted text off, only column 12 values 3 and 4 draw a label. Any other
                     ' value draws nothing.
@@ -202,20 +202,20 @@ JUChk1:
                         If mh.CadData(ipj, 2) < mh.CadData(ipj, 4) Then
                             mx1 = (Val(mh.CadData(ipj, 1)) + Val(mh.CadData(ipj, 3))) / 2 - FontBox.Width / 2
                             my1 = -(Val(mh.CadData(ipj, 2)) + Val(mh.CadData(ipj, 4))) / 2 + FontBox.Height / 2
-                            iny.DrawString(KAsb, Ft, FS, mx1, my1)
+                            CanvasGraphics.DrawString(KAsb, Ft, FS, mx1, my1)
                         Else
                             mx1 = (Val(mh.CadData(ipj, 1)) + Val(mh.CadData(ipj, 3))) / 2 - FontBox.Width / 2
                             my1 = -(Val(mh.CadData(ipj, 2)) + Val(mh.CadData(ipj, 4))) / 2 + FontBox.Height / 2
-                            iny.DrawString(KAsb, Ft, FS, mx1, my1)
+                            CanvasGraphics.DrawString(KAsb, Ft, FS, mx1, my1)
                         End If
                     ElseIf mh.CadData(ipj, 12) = 4 Then
                         mx1 = (Val(mh.CadData(ipj, 1)) + Val(mh.CadData(ipj, 3))) / 2 + 100
                         my1 = -(Val(mh.CadData(ipj, 2)) + Val(mh.CadData(ipj, 4))) / 2 - FontBox.Height / 2
-                        iny.DrawString(KAsb, Ft, FS, mx1, my1)
+                        CanvasGraphics.DrawString(KAsb, Ft, FS, mx1, my1)
                     End If
                 End If
             End If
-            iny.ScaleTransform(1, -1)     ' 図面反転
+            CanvasGraphics.ScaleTransform(1, -1)     ' 図面反転
 
         ElseIf mh.CadData(ipj, 0) = 12 Then '両窓十字記号
 
@@ -225,30 +225,30 @@ JUChk1:
             Next
 
             Pn.Width = 50
-            iny.DrawLine(Pn, Sx(1), Sx(2), Sx(3), Sx(4))
+            CanvasGraphics.DrawLine(Pn, Sx(1), Sx(2), Sx(3), Sx(4))
 
             ' A 150 circle drawn at offset (-128, -97) has its centre at (x-53, y-22), and one at
             ' (-22, -53) has its centre at (x+53, y+22). In each case both circles sit just beyond
             ' their own end of the line.
             If mh.CadData(ipj, 1) < mh.CadData(ipj, 3) And mh.CadData(ipj, 2) < mh.CadData(ipj, 4) Then 'ＵＰ１　DN３
 
-                iny.DrawEllipse(Pn, Sx(1) - 128, Sx(2) - 97, 150, 150)
-                iny.DrawEllipse(Pn, Sx(3) - 22, Sx(4) - 53, 150, 150)
+                CanvasGraphics.DrawEllipse(Pn, Sx(1) - 128, Sx(2) - 97, 150, 150)
+                CanvasGraphics.DrawEllipse(Pn, Sx(3) - 22, Sx(4) - 53, 150, 150)
 
             ElseIf mh.CadData(ipj, 1) < mh.CadData(ipj, 3) And mh.CadData(ipj, 2) > mh.CadData(ipj, 4) Then ' DN1　UP3
 
-                iny.DrawEllipse(Pn, Sx(1) - 128, Sx(2) - 53, 150, 150)
-                iny.DrawEllipse(Pn, Sx(3) - 22, Sx(4) - 97, 150, 150)
+                CanvasGraphics.DrawEllipse(Pn, Sx(1) - 128, Sx(2) - 53, 150, 150)
+                CanvasGraphics.DrawEllipse(Pn, Sx(3) - 22, Sx(4) - 97, 150, 150)
 
             ElseIf mh.CadData(ipj, 1) > mh.CadData(ipj, 3) And mh.CadData(ipj, 2) < mh.CadData(ipj, 4) Then ' UP1　DN3
 
-                iny.DrawEllipse(Pn, Sx(1) - 22, Sx(2) - 97, 150, 150)
-                iny.DrawEllipse(Pn, Sx(3) - 128, Sx(4) - 53, 150, 150)
+                CanvasGraphics.DrawEllipse(Pn, Sx(1) - 22, Sx(2) - 97, 150, 150)
+                CanvasGraphics.DrawEllipse(Pn, Sx(3) - 128, Sx(4) - 53, 150, 150)
 
             ElseIf mh.CadData(ipj, 1) > mh.CadData(ipj, 3) And mh.CadData(ipj, 2) > mh.CadData(ipj, 4) Then ' DN1　UP3
 
-                iny.DrawEllipse(Pn, Sx(1) - 22, Sx(2) - 53, 150, 150)
-                iny.DrawEllipse(Pn, Sx(3) - 128, Sx(4) - 97, 150, 150)
+                CanvasGraphics.DrawEllipse(Pn, Sx(1) - 22, Sx(2) - 53, 150, 150)
+                CanvasGraphics.DrawEllipse(Pn, Sx(3) - 128, Sx(4) - 97, 150, 150)
             End If
 
 
@@ -272,7 +272,7 @@ JUChk1:
                         Sx(ip2) = Int(Val(mh.CadData(ip, ip2)))
                     Next
 
-                    iny.DrawLine(Pn, Sx(1), Sx(2), Sx(3), Sx(4))
+                    CanvasGraphics.DrawLine(Pn, Sx(1), Sx(2), Sx(3), Sx(4))
 
                     '文字の位置決定用
                     If LX1 = 0 Then
@@ -357,14 +357,14 @@ JUChk1:
 
             ' Flipped only around the label; the flip right after DrawString restores the
             ' transform.
-            iny.ScaleTransform(1, -1)     ' 図面反転
+            CanvasGraphics.ScaleTransform(1, -1)     ' 図面反転
 
-            Dim FontBox2 As System.Drawing.SizeF = iny.MeasureString(KAsb, Ft, 5000, Ns)
+            Dim FontBox2 As System.Drawing.SizeF = CanvasGraphics.MeasureString(KAsb, Ft, 5000, Ns)
             mx1 = Int((Val(mh.wxx1) + Val(mh.wxx2)) / 2) - Math.Round(FontBox2.Width / 2, 0)
             my1 = -Int((Val(mh.wyy1) + Val(mh.wyy2)) / 2) - Math.Round(FontBox2.Height / 2, 0)
-            iny.DrawString(KAsb, Ft, FS, mx1, my1)
+            CanvasGraphics.DrawString(KAsb, Ft, FS, mx1, my1)
 
-            iny.ScaleTransform(1, -1)     ' 図面反転
+            CanvasGraphics.ScaleTransform(1, -1)     ' 図面反転
             Ft.Dispose()
             Ft = New System.Drawing.Font(ml.Ό(), WF, System.Drawing.FontStyle.Regular)
 
@@ -385,7 +385,7 @@ JUChk1:
                         Sx(ip2) = Int(Val(mh.CadData(ip, ip2)))
                     Next
 
-                    iny.DrawLine(Pn, Sx(1), Sx(2), Sx(3), Sx(4))
+                    CanvasGraphics.DrawLine(Pn, Sx(1), Sx(2), Sx(3), Sx(4))
 
                     '文字の位置決定用
                     If LX1 = 0 Then
@@ -435,14 +435,14 @@ JUChk1:
             Ft.Dispose()
             Ft = New System.Drawing.Font(ml.Ό(), WF, System.Drawing.FontStyle.Bold)
 
-            iny.ScaleTransform(1, -1)     ' 図面反転
+            CanvasGraphics.ScaleTransform(1, -1)     ' 図面反転
 
-            Dim FontBox2 As System.Drawing.SizeF = iny.MeasureString(KAsb, Ft, 5000, Ns)
+            Dim FontBox2 As System.Drawing.SizeF = CanvasGraphics.MeasureString(KAsb, Ft, 5000, Ns)
             mx1 = Int((Val(mh.wxx1) + Val(mh.wxx2)) / 2) - Math.Round(FontBox2.Width / 2, 0)
             my1 = -Int((Val(mh.wyy1) + Val(mh.wyy2)) / 2) - Math.Round(FontBox2.Height / 2, 0)
-            iny.DrawString(KAsb, Ft, FS, mx1, my1)
+            CanvasGraphics.DrawString(KAsb, Ft, FS, mx1, my1)
 
-            iny.ScaleTransform(1, -1)     ' 図面反転
+            CanvasGraphics.ScaleTransform(1, -1)     ' 図面反転
             Ft.Dispose()
             Ft = New System.Drawing.Font(ml.Ό(), WF, System.Drawing.FontStyle.Regular)
 
@@ -454,7 +454,7 @@ JUChk1:
             For ip = 1 To 4
                 Sx(ip) = Int(Val(mh.CadData(ipj, ip)))
             Next
-            iny.DrawLine(Pn, Sx(1), Sx(2), Sx(3), Sx(4))
+            CanvasGraphics.DrawLine(Pn, Sx(1), Sx(2), Sx(3), Sx(4))
 
         ElseIf mh.CadData(ipj, 0) = 4 Then ' 壁体
 
@@ -471,7 +471,7 @@ JUChk1:
                     BT.Width = 150
                     BT.Height = Int(Math.Abs(Val(mh.CadData(ipj, 2)) - Val(mh.CadData(ipj, 4))))
 
-                    iny.DrawRectangle(Pn, BT)
+                    CanvasGraphics.DrawRectangle(Pn, BT)
 
                 ElseIf mh.CadData(ipj, 2) = mh.CadData(ipj, 4) Then ' Y軸線が同じ（Xのみ）
 
@@ -480,7 +480,7 @@ JUChk1:
                     BT.Width = Int(Math.Abs(Val(mh.CadData(ipj, 1)) - Val(mh.CadData(ipj, 3))))
                     BT.Height = 150
 
-                    iny.DrawRectangle(Pn, BT)
+                    CanvasGraphics.DrawRectangle(Pn, BT)
 
                 Else
 
@@ -500,10 +500,10 @@ JUChk1:
                     ' The two long lines run 75 either side of the axis, and the end lines close
                     ' them. This gives the same 150 width as the rectangles drawn for axis-aligned
                     ' walls.
-                    iny.DrawLine(Pn, Sx(1) + Sx(6), Sx(2) - Sx(5), Sx(3) + Sx(6), Sx(4) - Sx(5))
-                    iny.DrawLine(Pn, Sx(1) - Sx(6), Sx(2) + Sx(5), Sx(3) - Sx(6), Sx(4) + Sx(5))
-                    iny.DrawLine(Pn, Sx(1) + Sx(6), Sx(2) - Sx(5), Sx(1) - Sx(6), Sx(2) + Sx(5)) '端の線
-                    iny.DrawLine(Pn, Sx(3) + Sx(6), Sx(4) - Sx(5), Sx(3) - Sx(6), Sx(4) + Sx(5))
+                    CanvasGraphics.DrawLine(Pn, Sx(1) + Sx(6), Sx(2) - Sx(5), Sx(3) + Sx(6), Sx(4) - Sx(5))
+                    CanvasGraphics.DrawLine(Pn, Sx(1) - Sx(6), Sx(2) + Sx(5), Sx(3) - Sx(6), Sx(4) + Sx(5))
+                    CanvasGraphics.DrawLine(Pn, Sx(1) + Sx(6), Sx(2) - Sx(5), Sx(1) - Sx(6), Sx(2) + Sx(5)) '端の線
+                    CanvasGraphics.DrawLine(Pn, Sx(3) + Sx(6), Sx(4) - Sx(5), Sx(3) - Sx(6), Sx(4) + Sx(5))
 
                 End If
 
@@ -515,10 +515,10 @@ JUChk1:
                 Next
 
                 Pn.Width = 80
-                iny.DrawLine(Pn, Sx(1), Sx(2), Sx(3), Sx(4))
+                CanvasGraphics.DrawLine(Pn, Sx(1), Sx(2), Sx(3), Sx(4))
 
-                iny.FillRectangle(FS, Sx(1) - 80, Sx(2) - 80, 160, 160)
-                iny.FillRectangle(FS, Sx(3) - 80, Sx(4) - 80, 160, 160)
+                CanvasGraphics.FillRectangle(FS, Sx(1) - 80, Sx(2) - 80, 160, 160)
+                CanvasGraphics.FillRectangle(FS, Sx(3) - 80, Sx(4) - 80, 160, 160)
 
             End If
 
@@ -684,9 +684,9 @@ WAChk1:
 
             ' Same pairing as the other flips: all Exit Sub checks for type 4 come before this, so
             ' the flip at the end of the branch always undoes it.
-            iny.ScaleTransform(1, -1)     ' 図面反転
+            CanvasGraphics.ScaleTransform(1, -1)     ' 図面反転
 
-            Dim FontBox As System.Drawing.SizeF = iny.MeasureString(KAsb, Ft, 3000, Ns)
+            Dim FontBox As System.Drawing.SizeF = CanvasGraphics.MeasureString(KAsb, Ft, 3000, Ns)
 
             ' Column 12 chooses where the label goes: 1 puts it above, 2 to the right, and other
             ' values use the slanted placement.
@@ -695,22 +695,22 @@ WAChk1:
 
                 mx1 = (Val(mh.CadData(ipj, 1)) + Val(mh.CadData(ipj, 3))) / 2 - FontBox.Width / 2
                 my1 = -Val(mh.CadData(ipj, 4)) - 50 - FontBox.Height
-                iny.DrawString(KAsb, Ft, FS, mx1, my1)
+                CanvasGraphics.DrawString(KAsb, Ft, FS, mx1, my1)
 
             ElseIf mh.CadData(ipj, 12) = 2 Then '２の時、右に
 
                 If mh.YkabeMojiHyojiChk = True Then
                     mx1 = Val(mh.CadData(ipj, 3))
                     my1 = -((Val(mh.CadData(ipj, 2)) + Val(mh.CadData(ipj, 4))) / 2)
-                    iny.TranslateTransform(mx1, my1)        '図形の移動
-                    iny.RotateTransform(-90)
-                    iny.DrawString(KAsb, Ft, FS, -(FontBox.Width / 2), -FontBox.Height - 50)
-                    iny.RotateTransform(90)
-                    iny.TranslateTransform(-mx1, -my1)        '図形の移動（元に戻す）
+                    CanvasGraphics.TranslateTransform(mx1, my1)        '図形の移動
+                    CanvasGraphics.RotateTransform(-90)
+                    CanvasGraphics.DrawString(KAsb, Ft, FS, -(FontBox.Width / 2), -FontBox.Height - 50)
+                    CanvasGraphics.RotateTransform(90)
+                    CanvasGraphics.TranslateTransform(-mx1, -my1)        '図形の移動（元に戻す）
                 Else
                     mx1 = Int(Val(mh.CadData(ipj, 3)) - 50) - Math.Round(FontBox.Width, 0)
                     my1 = -Int((Val(mh.CadData(ipj, 2)) + Val(mh.CadData(ipj, 4))) / 2) - 30 - Math.Round(FontBox.Height / 2, 0)
-                    iny.DrawString(KAsb, Ft, FS, mx1, my1)
+                    CanvasGraphics.DrawString(KAsb, Ft, FS, mx1, my1)
                 End If
 
             Else
@@ -723,37 +723,37 @@ WAChk1:
                     If CT < -45 And CT > -90 Then CT = 180 + CT
                     mx1 = ((Val(mh.CadData(ipj, 1)) + Val(mh.CadData(ipj, 3))) / 2)
                     my1 = -((Val(mh.CadData(ipj, 2)) + Val(mh.CadData(ipj, 4))) / 2)
-                    iny.TranslateTransform(mx1, my1)        '図形の移動
-                    iny.RotateTransform(-CT)
-                    iny.DrawString(KAsb, Ft, FS, -(FontBox.Width / 2), -FontBox.Height - 50)
-                    iny.RotateTransform(CT)
-                    iny.TranslateTransform(-mx1, -my1)        '図形の移動（元に戻す）
+                    CanvasGraphics.TranslateTransform(mx1, my1)        '図形の移動
+                    CanvasGraphics.RotateTransform(-CT)
+                    CanvasGraphics.DrawString(KAsb, Ft, FS, -(FontBox.Width / 2), -FontBox.Height - 50)
+                    CanvasGraphics.RotateTransform(CT)
+                    CanvasGraphics.TranslateTransform(-mx1, -my1)        '図形の移動（元に戻す）
                 Else
                     If mh.CadData(ipj, 12) = 3 Then
                         If mh.CadData(ipj, 2) < mh.CadData(ipj, 4) Then
                             mx1 = (Val(mh.CadData(ipj, 1)) + Val(mh.CadData(ipj, 3))) / 2 - FontBox.Width
                             my1 = -(Val(mh.CadData(ipj, 2)) + Val(mh.CadData(ipj, 4))) / 2 - 30 - FontBox.Height
-                            iny.DrawString(KAsb, Ft, FS, mx1, my1)
+                            CanvasGraphics.DrawString(KAsb, Ft, FS, mx1, my1)
                         Else
                             mx1 = (Val(mh.CadData(ipj, 1)) + Val(mh.CadData(ipj, 3))) / 2
                             my1 = -(Val(mh.CadData(ipj, 2)) + Val(mh.CadData(ipj, 4))) / 2 - 30 - FontBox.Height
-                            iny.DrawString(KAsb, Ft, FS, mx1, my1)
+                            CanvasGraphics.DrawString(KAsb, Ft, FS, mx1, my1)
                         End If
                     ElseIf mh.CadData(ipj, 12) = 4 Then
                         mx1 = (Val(mh.CadData(ipj, 1)) + Val(mh.CadData(ipj, 3))) / 2 - 50 - FontBox.Width
                         my1 = -(Val(mh.CadData(ipj, 2)) + Val(mh.CadData(ipj, 4))) / 2 - 30 - FontBox.Height / 2
-                        iny.DrawString(KAsb, Ft, FS, mx1, my1)
+                        CanvasGraphics.DrawString(KAsb, Ft, FS, mx1, my1)
                     End If
                 End If
             End If
-            iny.ScaleTransform(1, -1)     ' 図面反転
+            CanvasGraphics.ScaleTransform(1, -1)     ' 図面反転
         Else
             ' Any other kind is drawn as a plain line with the pen's original width.
             Dim ip As Integer
             For ip = 1 To 4
                 Sx(ip) = Int(Val(mh.CadData(ipj, ip)))
             Next
-            iny.DrawLine(Pn, Sx(1), Sx(2), Sx(3), Sx(4))
+            CanvasGraphics.DrawLine(Pn, Sx(1), Sx(2), Sx(3), Sx(4))
         End If
         Finally
             Ft.Dispose()

@@ -1,7 +1,7 @@
 Partial Public Class maincad
     Inherits Form
 
-    Private Sub tjc()
+    Private Sub ClearSelectionMarks()
 
         Dim ii As Integer
         Dim lcc As Integer = 0
@@ -73,7 +73,7 @@ Partial Public Class maincad
 
     End Sub
 
-    Private Sub tjd()
+    Private Sub PickHasiraOrKanamonoPoint()
 
         Dim ii As Integer
 
@@ -84,11 +84,11 @@ Partial Public Class maincad
         ' Redraw first, so the highlight below is painted over a fresh view.
         Call GamenSaihyoji()
 
-        ' Clears the previous selection first: tje turns every element still at state 5 back to
+        ' Clears the previous selection first: ClearPointMarks turns every element still at state 5 back to
         ' its normal state, so calling it after the loops below would also undo the new mark.
-        Call tje()
+        Call ClearPointMarks()
 
-        Call thf()
+        Call SnapToNearestEndPoint()
 
         Dim b1 As New SolidBrush(ColorTranslator.FromOle(RGB(245, 255, 255)))
         Dim p1 As New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
@@ -98,7 +98,7 @@ Partial Public Class maincad
             For ii = 1 To mh.LineCount
 
                 ' Circles match exact coordinates on any floor; only the first match is marked.
-                If mh.CadData(ii, 0) = 8 And mh.CadData(ii, 1) = imq And mh.CadData(ii, 2) = imr Then
+                If mh.CadData(ii, 0) = 8 And mh.CadData(ii, 1) = ClickX And mh.CadData(ii, 2) = ClickY Then
 
                     mh.CadData(ii, 7) = 5
                     xx1(1) = Int(Val(mh.CadData(ii, 1)))
@@ -106,7 +106,7 @@ Partial Public Class maincad
                     p1 = New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
                     ' Diameter 500 centred on the point, so the box starts 250 left of and above
                     ' it.
-                    iny.DrawEllipse(p1, xx1(1) - 250, xx1(2) - 250, 500, 500)
+                    CanvasGraphics.DrawEllipse(p1, xx1(1) - 250, xx1(2) - 250, 500, 500)
 
                     ' In work style 6, the picked row and its coordinates are kept for the next
                     ' step.
@@ -121,20 +121,20 @@ Partial Public Class maincad
 
             Next ii
 
-            ' With no match, the attribute menu is not enabled and imv keeps its value.
+            ' With no match, the attribute menu is not enabled and PickedCadRow keeps its value.
             Exit Sub
 
         Else
 
             For ii = 1 To mh.LineCount
 
-                If mh.CadData(ii, 0) = 400 And mh.CadData(ii, 8) = mh.Kaisu And mh.CadData(ii, 1) = imq And mh.CadData(ii, 2) = imr Then
+                If mh.CadData(ii, 0) = 400 And mh.CadData(ii, 8) = mh.Kaisu And mh.CadData(ii, 1) = ClickX And mh.CadData(ii, 2) = ClickY Then
 
                     mh.CadData(ii, 7) = 5
                     xx1(1) = Int(Val(mh.CadData(ii, 1)))
                     xx1(2) = Int(Val(mh.CadData(ii, 2)))
                     b1 = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255)))
-                    iny.FillEllipse(b1, xx1(1) - 100, xx1(2) - 100, 200, 200)
+                    CanvasGraphics.FillEllipse(b1, xx1(1) - 100, xx1(2) - 100, 200, 200)
 
                     If mh.WorkStyle = 6 Then
                         mh.WWorkLine = ii
@@ -151,13 +151,13 @@ Partial Public Class maincad
             ' wins over a column.
             For ii = 1 To mh.LineCount
 
-                If mh.CadData(ii, 0) = 6 And mh.CadData(ii, 8) = mh.Kaisu And mh.CadData(ii, 1) = imq And mh.CadData(ii, 2) = imr Then
+                If mh.CadData(ii, 0) = 6 And mh.CadData(ii, 8) = mh.Kaisu And mh.CadData(ii, 1) = ClickX And mh.CadData(ii, 2) = ClickY Then
 
                     mh.CadData(ii, 7) = 5
                     xx1(1) = Int(Val(mh.CadData(ii, 1)))
                     xx1(2) = Int(Val(mh.CadData(ii, 2)))
                     b1 = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255)))
-                    iny.FillRectangle(b1, xx1(1) - 80, xx1(2) - 80, 160, 160)
+                    CanvasGraphics.FillRectangle(b1, xx1(1) - 80, xx1(2) - 80, 160, 160)
 
                     If mh.WorkStyle = 6 Then
                         mh.WWorkLine = ii
@@ -179,12 +179,12 @@ SentakuKakutei:
         属性編集ToolStripMenuItem.Enabled = True
 
         mh.SentakuZumiChk = True
-        imv = 0
+        PickedCadRow = 0
 
     End Sub
 
 
-    Private Sub tje()
+    Private Sub ClearPointMarks()
 
         Dim ii As Integer
 
@@ -202,7 +202,7 @@ SentakuKakutei:
                 xx1(1) = Int(Val(mh.CadData(ii, 1)))
                 xx1(2) = Int(Val(mh.CadData(ii, 2)))
                 b1 = New SolidBrush(ColorTranslator.FromOle(RGB(0, 153, 153)))
-                iny.FillRectangle(b1, xx1(1) - 80, xx1(2) - 80, 160, 160)
+                CanvasGraphics.FillRectangle(b1, xx1(1) - 80, xx1(2) - 80, 160, 160)
 
             ElseIf mh.CadData(ii, 7) = 5 And mh.CadData(ii, 0) = 400 Then
 
@@ -211,7 +211,7 @@ SentakuKakutei:
                 xx1(1) = Int(Val(mh.CadData(ii, 1)))
                 xx1(2) = Int(Val(mh.CadData(ii, 2)))
                 b1 = New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 255)))
-                iny.FillEllipse(b1, xx1(1) - 100, xx1(2) - 100, 200, 200)
+                CanvasGraphics.FillEllipse(b1, xx1(1) - 100, xx1(2) - 100, 200, 200)
 
             ElseIf mh.CadData(ii, 7) = 5 And mh.CadData(ii, 0) = 8 Then
 
@@ -220,7 +220,7 @@ SentakuKakutei:
                 xx1(1) = Int(Val(mh.CadData(ii, 1)))
                 xx1(2) = Int(Val(mh.CadData(ii, 2)))
                 p1 = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
-                iny.DrawEllipse(p1, xx1(1) - 250, xx1(2) - 250, 500, 500)
+                CanvasGraphics.DrawEllipse(p1, xx1(1) - 250, xx1(2) - 250, 500, 500)
 
             End If
 

@@ -174,7 +174,7 @@ myerr:
         KiFile = FreeFile()
         FileOpen(KiFile, FN, OpenMode.Binary, OpenAccess.Read)
         ' A binary read into KankyoSettei, so the file layout must match that structure exactly.
-        ' On failure the file is deleted and tga is called.
+        ' On failure the file is deleted and SetDefaultKankyoSettei is called.
         FileGet(KiFile, KankyoSettei)
         FileClose(KiFile)
         Exit Sub
@@ -182,7 +182,7 @@ myerr:
         FileClose(KiFile)
         MessageBox.Show(ml.問11, ml.mg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         System.IO.File.Delete(FN)
-        tga()
+        SetDefaultKankyoSettei()
     End Sub
 
 
@@ -201,7 +201,7 @@ myerr:
         FileClose(KiFile)
         MessageBox.Show(ml.問12, ml.mg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         System.IO.File.Delete(FN)
-        tgc()
+        SaveDefaultChitairyokuKankyo()
     End Sub
 
 
@@ -338,7 +338,7 @@ myerr:
                     GamenSaihyoji()
                     main_bord.Focus()
                 ElseIf JikuHyoji = 1 Or JikuHyoji = 2 Or JikuHyoji = 3 Then
-                    tcr()
+                    DrawJikugumiView()
                     sub_bord.Focus()
                 End If
             Else
@@ -430,7 +430,7 @@ myerr:
             Panel筋かい表.Left = main_bord.Left + main_bord.Width - Panel筋かい表.Width
             Panel筋かい表.Top = main_bord.Top
         ElseIf JikuHyoji = 1 Or JikuHyoji = 2 Or JikuHyoji = 3 Then
-            tcr()
+            DrawJikugumiView()
             Panel筋かい表.Left = sub_bord.Left + sub_bord.Width - Panel筋かい表.Width
             Panel筋かい表.Top = sub_bord.Top
         End If

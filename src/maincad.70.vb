@@ -6,7 +6,7 @@ Partial Public Class maincad
 
     '2000.09.18
 
-    Private Sub tjf()
+    Private Sub SelectSmallestElement()
         '最小要素選択処理
         If mh.Kaku3Count = 0 And mh.Kaku4Count = 0 And mh.TakakuYukaCount = 0 Then
             Exit Sub
@@ -32,8 +32,8 @@ Partial Public Class maincad
             GoTo tjfLBL_02
         End If
 
-        ' The pick counts were zeroed above, so they are nonzero next only if tit() set them.
-        tit()
+        ' The pick counts were zeroed above, so they are nonzero next only if PickKaku4Zone() set them.
+        PickKaku4Zone()
 
         '面積
         If mh.SentakuKaku4Count = 0 And mh.SentakuKaku3Count = 0 Then
@@ -81,7 +81,7 @@ Partial Public Class maincad
         GoTo tjfLBL_99
         '------------------------------------------------
 tjfLBL_01:
-        tix()
+        PickKaku4Room()
 
         '面積
         If mh.SentakuKaku4Count = 0 And mh.SentakuKaku3Count = 0 Then
@@ -128,13 +128,13 @@ tjfLBL_01:
         '------------------------------------------------
 tjfLBL_02:
         mh.Situmei2 = ""
-        tiu()       '室名及び番号 
+        PickKaku3Triangle()       '室名及び番号 
         If mh.SentakuKaku4Count = 0 And mh.SentakuKaku3Count = 0 Then
             GoTo tjfLBL_03
         End If
 
         ' Labels are marked only when SentakuZumiChk is already true here; nothing on this path
-        ' sets it, so only tit(), tix() or tiu() can have done so.
+        ' sets it, so only PickKaku4Zone(), PickKaku4Room() or PickKaku3Triangle() can have done so.
         If mh.WorkSentakuSyile = 0 And mh.SentakuZumiChk Then
             For ix = 1 To mh.LineCount
                 If mh.CadData(ix, 9) = mh.SentakuKaku3Count And mh.CadData(ix, 0) = 5 And mh.CadData(ix, 8) = mh.Kaisu Then
@@ -160,7 +160,7 @@ tjfLBL_02:
 tjfLBL_03:
         ' Floor polygons are searched only in mode 0.
         If mh.WorkSentakuSyile = 0 Then
-            tiy()
+            PickClosedShapeByRay()
             If mh.SentakuTakakuYukaCount <> 0 Then
                 For ix = 1 To mh.LineCount
                     If mh.CadData(ix, 9) = mh.SentakuTakakuYukaCount And mh.CadData(ix, 0) = 500 And mh.CadData(ix, 8) = mh.Kaisu Then
@@ -180,7 +180,7 @@ tjfLBL_03:
                         mh.CadData(ix, 10) = 8
                     End If
                 Next ix
-                thv()
+                DrawSelectedTakakuYuka()
                 属性編集ToolStripMenuItem.Enabled = True
                 mh.SentakuZumiChk = True
             End If
@@ -202,7 +202,7 @@ tjfLBL_99:
         mh.WWxx2 = 0
         Console.Beep()
     End Sub
-    Private Sub tjg()
+    Private Sub SelectFloorUnderClick()
         '最小要素選択処理
         If mh.Kaku3Count = 0 And mh.Kaku4Count = 0 And mh.TakakuYukaCount = 0 Then
             Exit Sub
@@ -218,14 +218,14 @@ tjfLBL_99:
             End If
         Next ix
         GamenSaihyoji() '画面再描画 a 
-        tix()   '面積
-        ' Each later search runs only if the previous one selected nothing, so tix() takes
-        ' precedence over tiu(), and tiu() over tiy().
+        PickKaku4Room()   '面積
+        ' Each later search runs only if the previous one selected nothing, so PickKaku4Room() takes
+        ' precedence over PickKaku3Triangle(), and PickKaku3Triangle() over PickClosedShapeByRay().
         If mh.SentakuZumiChk = False Then
             mh.Situmei2 = ""
-            tiu()       '室名及び番号 
+            PickKaku3Triangle()       '室名及び番号 
             If mh.SentakuZumiChk = False Then
-                tiy() '天井高さ
+                PickClosedShapeByRay() '天井高さ
             End If
         End If
         If mh.SentakuZumiChk Then
@@ -236,7 +236,7 @@ tjfLBL_99:
         Exit Sub
         '------------------------------------------------
     End Sub
-    Private Sub tjh()
+    Private Sub PickBeamLine()
         '2000.09.18
 
         If mh.LineCount = 0 Then
@@ -244,7 +244,7 @@ tjfLBL_99:
         End If
         ' All text annotations go back to 31/0 before the redraw, so at most one stays marked
         ' after this pick.
-        tji()
+        ClearBeamMarks()
         GamenSaihyoji() '画面再描画 a 
         Dim myPen As New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
         Dim myBrush As New SolidBrush(ColorTranslator.FromOle(RGB(245, 255, 255)))
@@ -258,8 +258,8 @@ tjfLBL_99:
                 ' The hit box is the stored endpoints widened by 60 on each side and tested with
                 ' strict bounds, so a click exactly on its edge misses; the first matching
                 ' annotation wins.
-                If Math.Min(mh.wxx1, mh.wxx2 - 120) < imq And imq < Math.Max(mh.wxx2, mh.wxx1 + 120) _
-                    And Math.Min(mh.wyy1, mh.wyy2 - 120) < imr And imr < Math.Max(mh.wyy2, mh.wyy1 + 120) Then
+                If Math.Min(mh.wxx1, mh.wxx2 - 120) < ClickX And ClickX < Math.Max(mh.wxx2, mh.wxx1 + 120) _
+                    And Math.Min(mh.wyy1, mh.wyy2 - 120) < ClickY And ClickY < Math.Max(mh.wyy2, mh.wyy1 + 120) Then
                     mh.CadData(ix, 7) = 5
                     mh.CadData(ix, 10) = 4
                     '---------------------------
@@ -279,10 +279,10 @@ tjfLBL_99:
                     myrect.Height = Int(Math.Abs(Val(mh.CadData(ix, 2)) - Val(mh.CadData(ix, 4)))) + 120
                     myBrush.Dispose()
                     myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 204, 255)))
-                    iny.FillRectangle(myBrush, myrect)
+                    CanvasGraphics.FillRectangle(myBrush, myrect)
                     myPen.Dispose()
                     myPen = New Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
-                    iny.DrawRectangle(myPen, myrect)
+                    CanvasGraphics.DrawRectangle(myPen, myrect)
                     mh.WWxx1 = mh.CadData(ix, 1)
                     mh.WWyy1 = mh.CadData(ix, 2)
                     mh.WWxx2 = mh.CadData(ix, 3)
@@ -303,7 +303,7 @@ tjhLBL_01:
         属性編集ToolStripMenuItem.Enabled = True
         mh.SentakuZumiChk = True
     End Sub
-    Private Sub tji()
+    Private Sub ClearBeamMarks()
         For ix = 1 To mh.LineCount
             If mh.CadData(ix, 0) = 7 Then
                 mh.CadData(ix, 7) = 31

@@ -11,12 +11,12 @@ Partial Public Class maincad
     '-----------------------------------------------------
     'ｴﾘｱ 選択
     '-----------------------------------------------------
-    Private Sub tjj()
+    Private Sub ApplyAreaSelection()
         ' Applies the dragged rectangle to the active mode. Mode 2 deletes enclosed diagonals.
         ' Mode 12 and the work style 110 modes collect unique corner points into SankakuData, at
         ' most 100. Mode 0 under work style 2 moves enclosed floors and loose rows into imz. The
-        ' other modes pick enclosed rows into imz. The rectangle corners come from imi and imk for
-        ' x and from imm and imo for y.
+        ' other modes pick enclosed rows into imz. The rectangle corners come from DragStartX and DragEndX for
+        ' x and from DragStartY and DragEndY for y.
         Dim i, j, k, w2Kaisu As Integer
         Dim Num As Integer
         Dim WF As Integer
@@ -27,19 +27,19 @@ Partial Public Class maincad
         ' The dragged corners are normalized so that wxx1 <= wxx2 and wyy1 <= wyy2. Example: a
         ' drag from (300, 200) to (100, 50) gives x 100 to 300 and y 50 to 200. Every test below
         ' is strict, so a point lying exactly on an edge counts as outside.
-        If imi < imk Then
-            ma.mh.wxx1 = imi
-            ma.mh.wxx2 = imk
+        If DragStartX < DragEndX Then
+            ma.mh.wxx1 = DragStartX
+            ma.mh.wxx2 = DragEndX
         Else
-            ma.mh.wxx1 = imk
-            ma.mh.wxx2 = imi
+            ma.mh.wxx1 = DragEndX
+            ma.mh.wxx2 = DragStartX
         End If
-        If imm < imo Then
-            ma.mh.wyy1 = imm
-            ma.mh.wyy2 = imo
+        If DragStartY < DragEndY Then
+            ma.mh.wyy1 = DragStartY
+            ma.mh.wyy2 = DragEndY
         Else
-            ma.mh.wyy1 = imo
-            ma.mh.wyy2 = imm
+            ma.mh.wyy1 = DragEndY
+            ma.mh.wyy2 = DragStartY
         End If
         If ma.mh.WorkSentakuSyile = 2 Then  'FLﾗｲﾝ
             ' An empty list leaves at once, with no redraw and no beep.
@@ -77,7 +77,7 @@ Partial Public Class maincad
 
             ' Example: rows 1 to 5 of types 3, 4, 3, 9, 4, with row 2 inside the rectangle, keep
             ' rows 1, 3 and 5. Those become rows 1 to 3 and the count becomes 3. k also flows to
-            ' the common tail: a non-zero k runs tll with ina = k, while k = 0 ends with a redraw
+            ' the common tail: a non-zero k runs CompactDrawingTables with ina = k, while k = 0 ends with a redraw
             ' and a beep.
             ma.mh.NanameSinCount = k
 
@@ -283,19 +283,19 @@ TSugi1_1:
         ElseIf ma.mh.WorkSentakuSyile = 0 And ma.mh.WorkStyle = 2 Then
             ' These are the same normalized bounds as wxx1, wxx2, wyy1 and wyy2, held in local
             ' Singles for the group tests below.
-            If imi < imk Then
-                ww = imi
-                www = imk
+            If DragStartX < DragEndX Then
+                ww = DragStartX
+                www = DragEndX
             Else
-                ww = imk
-                www = imi
+                ww = DragEndX
+                www = DragStartX
             End If
-            If imm < imo Then
-                wwww = imm
-                wwwww = imo
+            If DragStartY < DragEndY Then
+                wwww = DragStartY
+                wwwww = DragEndY
             Else
-                wwww = imo
-                wwwww = imm
+                wwww = DragEndY
+                wwwww = DragStartY
             End If
             ' The temporary counters restart at 0 on every call, so moved groups are renumbered 1,
             ' 2 and so on in each selection.
@@ -419,12 +419,12 @@ TSugi1_1:
             Next i
 
             ' This branch ends here and never reaches the common tail. Found rows set EriaSerchChk
-            ' and run tll before the redraw; nothing found clears EriaSerchChk, redraws and beeps.
+            ' and run CompactDrawingTables before the redraw; nothing found clears EriaSerchChk, redraws and beeps.
             If ina > 0 Then
                 '頂点チェック
                 ma.mh.EriaSerchChk = True
 
-                tll()
+                CompactDrawingTables()
                 GamenSaihyoji()
             Else
                 ma.mh.EriaSerchChk = False
@@ -1383,11 +1383,11 @@ TSugi2_0:
 TSugi2_1:
             Next i
         End If
-        ' Only whole rows were picked, so ina takes the pick count and tll processes imz rows 1 to
+        ' Only whole rows were picked, so ina takes the pick count and CompactDrawingTables processes imz rows 1 to
         ' ina. When points and picks are both non-zero, neither of these two blocks runs.
         If w2Kaisu = 0 And k > 0 Then
             ina = k
-            tll()
+            CompactDrawingTables()
             '2008/4/25
         ElseIf w2Kaisu > 0 And k = 0 Then
             ' Points past the 100th were counted but never stored, so the published count is
@@ -1399,7 +1399,7 @@ TSugi2_1:
             Exit Sub
         End If
         ' Mode 0 ends here whenever no point was collected, with a redraw and a beep. This happens
-        ' even when rows were picked and tll ran just above, so mode 0 never reaches the flag
+        ' even when rows were picked and CompactDrawingTables ran just above, so mode 0 never reaches the flag
         ' handling below.
         If ma.mh.WorkSentakuSyile = 0 And w2Kaisu = 0 Then
             '2008/4/25 外部から
@@ -1407,10 +1407,10 @@ TSugi2_1:
             System.Console.Beep()
             Exit Sub
         End If
-        ' With DrawstyleChk set, ina is reset to k and tjp also runs, after tll when tll ran.
+        ' With DrawstyleChk set, ina is reset to k and DrawPickedRowsMagenta also runs, after CompactDrawingTables when CompactDrawingTables ran.
         If ma.mh.DrawstyleChk = True Then
             ina = k
-            tjp()
+            DrawPickedRowsMagenta()
         End If
         ' On success this path makes no redraw of its own; only the empty case redraws and beeps.
         If ina > 0 Then
@@ -1438,12 +1438,12 @@ TSugi2_1:
     ''' Marks the rows picked into imz (1 to ina) on the main board as thick magenta lines, the
     ''' thick frame that DrawstyleChk asks for.
     ''' </summary>
-    Private Sub tjp()
+    Private Sub DrawPickedRowsMagenta()
         Dim i As Integer
         Dim p As New Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
         p.Width = 30
         For i = 1 To ina
-            iny.DrawLine(p, CSng(Val(imz(i, 1))), CSng(Val(imz(i, 2))), CSng(Val(imz(i, 3))), CSng(Val(imz(i, 4))))
+            CanvasGraphics.DrawLine(p, CSng(Val(imz(i, 1))), CSng(Val(imz(i, 2))), CSng(Val(imz(i, 3))), CSng(Val(imz(i, 4))))
         Next i
     End Sub
 End Class

@@ -13,7 +13,7 @@ Partial Public Class maincad
     End Function
 
     '//===================================================================
-    Private Sub tjk()
+    Private Sub SelectFloorsInRectangle()
         Dim i As Integer = 0
         Dim j As Integer = 0
         Dim w As Integer = 0
@@ -27,10 +27,10 @@ Partial Public Class maincad
         Dim wx2 As Single = 0.0
         Dim wy1 As Single = 0.0
         Dim wy2 As Single = 0.0
-        ' The second corner of the dragged rectangle comes from imq and imr; it is stored before
+        ' The second corner of the dragged rectangle comes from ClickX and ClickY; it is stored before
         ' the bounds below are sorted.
-        imk = imq
-        imo = imr
+        DragEndX = ClickX
+        DragEndY = ClickY
         ' The buffer row counter restarts at zero, so each pick overwrites imz from row 1.
         ina = 0
 
@@ -43,19 +43,19 @@ Partial Public Class maincad
         If ma.mh.WorkSentakuSyile = 0 And (ma.mh.WorkStyle = 4 Or ma.mh.WorkStyle = 5) Then
             ' The corners are sorted so the tests below work whichever way the rectangle was
             ' dragged.
-            If imi < imk Then
-                wx1 = imi
-                wx2 = imk
+            If DragStartX < DragEndX Then
+                wx1 = DragStartX
+                wx2 = DragEndX
             Else
-                wx1 = imk
-                wx2 = imi
+                wx1 = DragEndX
+                wx2 = DragStartX
             End If
-            If imm < imo Then
-                wy1 = imm
-                wy2 = imo
+            If DragStartY < DragEndY Then
+                wy1 = DragStartY
+                wy2 = DragEndY
             Else
-                wy1 = imo
-                wy2 = imm
+                wy1 = DragEndY
+                wy2 = DragStartY
             End If
 
             If ma.mh.LineCount = 0 Then Exit Sub
@@ -224,10 +224,10 @@ Partial Public Class maincad
                 c = ma.mh.ItijiKaku4Count + ma.mh.ItijiKaku3Count + ma.mh.ItijiTakakuYukaCount
                 ' The message box closes on its own after 400 milliseconds.
                 irx(IntPtr.Zero, ma.ml.ozb() & c & ma.ml.ozc(), ma.ml.ғ(), 0, 0, 400)
-                tjr()
-                tpl()
-                tpj()
-                tlz()
+                DrawItijiKaku4Rooms()
+                DrawItijiKaku4Polygons()
+                DrawItijiKaku3Floors()
+                DrawItijiTakakuFloors()
 
 
             Else
@@ -240,7 +240,7 @@ Partial Public Class maincad
 
     End Sub
     '//===================================================================
-    Private Sub tjl()
+    Private Sub SelectKabetyoInRectangle()
 
         '壁座標指定検索
         Dim i As Integer = 0
@@ -252,19 +252,19 @@ Partial Public Class maincad
 
         ' The sorted bounds are stored in ma.mh, so they stay available after this routine
         ' returns.
-        If imi < imk Then
-            ma.mh.wxx1 = imi
-            ma.mh.wxx2 = imk
+        If DragStartX < DragEndX Then
+            ma.mh.wxx1 = DragStartX
+            ma.mh.wxx2 = DragEndX
         Else
-            ma.mh.wxx1 = imk
-            ma.mh.wxx2 = imi
+            ma.mh.wxx1 = DragEndX
+            ma.mh.wxx2 = DragStartX
         End If
-        If imm < imo Then
-            ma.mh.wyy1 = imm
-            ma.mh.wyy2 = imo
+        If DragStartY < DragEndY Then
+            ma.mh.wyy1 = DragStartY
+            ma.mh.wyy2 = DragEndY
         Else
-            ma.mh.wyy1 = imo
-            ma.mh.wyy2 = imm
+            ma.mh.wyy1 = DragEndY
+            ma.mh.wyy2 = DragStartY
         End If
 
         wc = 0
@@ -299,8 +299,8 @@ Partial Public Class maincad
         ' beep.
         ina = wc
         If ma.mh.DrawstyleChk = True Then
-            ' tjm runs before the hit check, even when no wall was found.
-            tjm()
+            ' FindKabetyoRectangleCrossings runs before the hit check, even when no wall was found.
+            FindKabetyoRectangleCrossings()
         End If
 
         If ina > 0 Then
@@ -315,9 +315,9 @@ Partial Public Class maincad
 
     ''' <summary>
     ''' Draws the triangle floors picked into imz (type 5, renumbered 1 to ItijiKaku3Count in
-    ''' column 9) in the pink of tpl, from their three start points.
+    ''' column 9) in the pink of DrawItijiKaku4Polygons, from their three start points.
     ''' </summary>
-    Private Sub tpj()
+    Private Sub DrawItijiKaku3Floors()
         Dim i, j, n As Integer
         Dim pp(2) As Point
         Dim b As New SolidBrush(ColorTranslator.FromOle(RGB(255, 204, 255)))
@@ -331,18 +331,18 @@ Partial Public Class maincad
                 End If
             Next j
             If n = 3 Then
-                iny.FillPolygon(b, pp)
-                iny.DrawPolygon(p, pp)
+                CanvasGraphics.FillPolygon(b, pp)
+                CanvasGraphics.DrawPolygon(p, pp)
             End If
         Next i
     End Sub
 
     ''' <summary>
     ''' Draws the polygon floors picked into imz (type 500, renumbered 1 to ItijiTakakuYukaCount in
-    ''' column 9) in the pink of tpl. As in tly, the start points are the corners in row order and a
+    ''' column 9) in the pink of DrawItijiKaku4Polygons. As in DrawTakakuYukaAreas, the start points are the corners in row order and a
     ''' polygon needs 3 to 30 of them.
     ''' </summary>
-    Private Sub tlz()
+    Private Sub DrawItijiTakakuFloors()
         Dim i, j, n As Integer
         Dim pp() As Point
         Dim b As New SolidBrush(ColorTranslator.FromOle(RGB(255, 204, 255)))
@@ -359,8 +359,8 @@ Partial Public Class maincad
             Next j
             If n > 2 Then
                 ReDim Preserve pp(n - 1)
-                iny.FillPolygon(b, pp)
-                iny.DrawPolygon(p, pp)
+                CanvasGraphics.FillPolygon(b, pp)
+                CanvasGraphics.DrawPolygon(p, pp)
             End If
 NextArea:
         Next i

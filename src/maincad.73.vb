@@ -8,7 +8,7 @@ Partial Public Class maincad
     Dim iqr As Integer
     Dim iqs As Integer
 
-    Private Sub tjm()
+    Private Sub FindKabetyoRectangleCrossings()
         Dim cnt As Object, cnt2 As Integer, lopCounter As Integer
         Dim xx1 As Double, xx2 As Double, xx3 As Double, xx4 As Double
         Dim yy1 As Double, yy2 As Double, yy3 As Double, yy4 As Double
@@ -63,7 +63,7 @@ CheckLine:
             logx = Fix((ky * kbaia2 - ky2 * kbaia) / delta * 10) / 10     'X座標1と2の交点を求める
             logy = Fix((kx2 * kbaia - kx * kbaia2) / delta * 10) / 10
 
-            ' This range test assumes xx1 <= xx2 and yy1 <= yy2, which holds because tjn sorts
+            ' This range test assumes xx1 <= xx2 and yy1 <= yy2, which holds because FindPointItemsInRectangle sorts
             ' wxx1/wxx2 and wyy1/wyy2. An edge with equal x skips the x test.
             If xx1 <> xx2 Then
                 If logx < xx1 Or xx2 < logx Then Continue For
@@ -121,23 +121,23 @@ CheckLine:
         End Select
     End Sub
 
-    Private Sub tjn()
+    Private Sub FindPointItemsInRectangle()
         Dim cnt As Integer
 
         iqp = 0 : iqq = 0 '壁線と窓の重複判定
         iqr = 0 : iqs = 0 '壁線と触るもの
 
-        ' imi..imo are Object, so these comparisons are late-bound.
-        If imi < imk Then
-            mh.wxx1 = imi : mh.wxx2 = imk
+        ' DragStartX..DragEndY are Object, so these comparisons are late-bound.
+        If DragStartX < DragEndX Then
+            mh.wxx1 = DragStartX : mh.wxx2 = DragEndX
         Else
-            mh.wxx1 = imk : mh.wxx2 = imi
+            mh.wxx1 = DragEndX : mh.wxx2 = DragStartX
         End If
 
-        If imm < imo Then
-            mh.wyy1 = imm : mh.wyy2 = imo
+        If DragStartY < DragEndY Then
+            mh.wyy1 = DragStartY : mh.wyy2 = DragEndY
         Else
-            mh.wyy1 = imo : mh.wyy2 = imm
+            mh.wyy1 = DragEndY : mh.wyy2 = DragStartY
         End If
 
 

@@ -5,7 +5,7 @@ Partial Public Class maincad
     ''' Draws each temporary room on the current floor as a pink rectangle, using the first four
     ''' matching wall rows, and can add its name.
     ''' </summary>
-    Private Sub tjr()
+    Private Sub DrawItijiKaku4Rooms()
         Dim j, i As Integer
         Dim Jida As Integer = 0 '自動Width半開判定　1なら開
         Dim izb(4) As Integer
@@ -118,18 +118,18 @@ Partial Public Class maincad
                             asb = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 204, 255))) '塗り(FillRegionメソッドのため)
 
                             ' The fill goes first so the outline stays visible on top of it.
-                            iny.FillRectangle(asb, rct) '空間描画()
-                            iny.DrawRectangle(apn, rct) '空間描画()
+                            CanvasGraphics.FillRectangle(asb, rct) '空間描画()
+                            CanvasGraphics.DrawRectangle(apn, rct) '空間描画()
 
                             '所在
-                            ipi = imz(j, 5)
+                            RoomLabelText = imz(j, 5)
                             ma.mh.SitumeiHyoji = imz(j, 14)
                             If 部屋名表示ToolStripMenuItem.Checked = True Then
                                 If ma.mh.SitumeiHyoji <> 1 Then '1は所在欄不明
 
                                     ' The view is flipped on y, so the text is flipped back to
                                     ' read upright and its y is negated.
-                                    iny.ScaleTransform(1, -1) '上下反転
+                                    CanvasGraphics.ScaleTransform(1, -1) '上下反転
 
 
                                     asb.Dispose()
@@ -138,15 +138,15 @@ Partial Public Class maincad
 
                                     izb(1) = Int((Val(ma.mh.wxx1) + Val(ma.mh.wxx2)) / 2)
                                     izb(2) = Int((Val(ma.mh.wyy1) + Val(ma.mh.wyy2)) / 2)
-                                    szi = iny.MeasureString(ipi, ife, 3000, strFormat)
+                                    szi = CanvasGraphics.MeasureString(RoomLabelText, ife, 3000, strFormat)
                                     x_taisyo = (izb(1) - Math.Round(szi.Width / 2, 0)) '文字列の横中央に
                                     ' The centre y is negated to match the flipped axis; the flip
                                     ' is undone below before the next room is filled.
                                     y_taisyo = (-izb(2) - Math.Round(szi.Height / 2, 0)) '文字列の縦中央を
 
-                                    iny.DrawString(ipi, ife, asb, x_taisyo, y_taisyo)
+                                    CanvasGraphics.DrawString(RoomLabelText, ife, asb, x_taisyo, y_taisyo)
 
-                                    iny.ScaleTransform(1, -1) '上下反転復活
+                                    CanvasGraphics.ScaleTransform(1, -1) '上下反転復活
 
                                 End If
 

@@ -17,7 +17,7 @@ Partial Public Class maincad
     ''' Draws every zone of the current floor in two passes. The second pass repeats only lines
     ''' whose column 7 is 5, so they end up on top of lines drawn in the first pass.
     ''' </summary>
-    Private Sub tjs()
+    Private Sub DrawYukaGoseiZones()
 
         Dim xx(4) As Integer
         Dim i, s, TJK, repi As Integer
@@ -93,13 +93,13 @@ Partial Public Class maincad
 
                         Next s
 
-                        iny.DrawLine(sc, xx(1), xx(2), xx(3), xx(4))
+                        CanvasGraphics.DrawLine(sc, xx(1), xx(2), xx(3), xx(4))
 
 
 
 
                         ' The first matching line sets the zone's bounding box and later lines
-                        ' only widen it. TJK stays 0 when no line matches, so that zone gets no
+                        ' only widen it. SelectFloorsInRectangle stays 0 when no line matches, so that zone gets no
                         ' label.
                         If CBool(TJK = 0) Then
 
@@ -218,7 +218,7 @@ Partial Public Class maincad
                     ' found at -y, which is why Y is negated below. The flip after DrawString
                     ' undoes this one, and the two must stay paired or every later drawing is
                     ' mirrored.
-                    iny.ScaleTransform(1, -1)
+                    CanvasGraphics.ScaleTransform(1, -1)
 
                     shu = 500
 
@@ -238,17 +238,17 @@ Partial Public Class maincad
                     xx(2) = Int(tyy)
                     ' Width 3000 caps the layout width, so longer text wraps. Subtracting half the
                     ' measured size centres the text on the point.
-                    stri = iny.MeasureString(zzz, drawFont, 3000, drawFormat)
+                    stri = CanvasGraphics.MeasureString(zzz, drawFont, 3000, drawFormat)
                     drawLocation.X = xx(1) - Round(stri.Width / 2, 0)
                     drawLocation.Y = -xx(2) - Round(stri.Height / 2, 0)
-                    iny.DrawString(zzz, drawFont, sb, drawLocation)
+                    CanvasGraphics.DrawString(zzz, drawFont, sb, drawLocation)
 
-                    iny.ScaleTransform(1, -1)
+                    CanvasGraphics.ScaleTransform(1, -1)
 
                     If 床剛性認識番号表示ToolStripMenuItem.Checked = True Then
                         ' With Option Strict Off the Integer zone number becomes its text.
                         zzz = repi
-                        iny.ScaleTransform(1, -1)
+                        CanvasGraphics.ScaleTransform(1, -1)
 
                         shu = 400
 
@@ -265,16 +265,16 @@ Partial Public Class maincad
 
                         xx(1) = Int(txx)
                         xx(2) = Int(tyy)
-                        stri = iny.MeasureString(zzz, drawFont, 3000, drawFormat)
+                        stri = CanvasGraphics.MeasureString(zzz, drawFont, 3000, drawFormat)
                         ' The number starts 500 units right of the centre so it clears the type
                         ' name. Only its vertical position is centred.
                         drawLocation.X = xx(1) + 500
                         drawLocation.Y = -xx(2) - Round(stri.Height / 2, 0)
 
                         ' Zone numbers are always red, whatever colour the lines are.
-                        iny.DrawString(zzz, drawFont, System.Drawing.Brushes.Red, drawLocation)
+                        CanvasGraphics.DrawString(zzz, drawFont, System.Drawing.Brushes.Red, drawLocation)
 
-                        iny.ScaleTransform(1, -1)
+                        CanvasGraphics.ScaleTransform(1, -1)
                     End If
                 End If
             Next
@@ -305,7 +305,7 @@ Partial Public Class maincad
                             xx(s) = Int(Val(mh.CadData(i, s)))
                         Next
 
-                        iny.DrawLine(sc, xx(1), xx(2), xx(3), xx(4))
+                        CanvasGraphics.DrawLine(sc, xx(1), xx(2), xx(3), xx(4))
 
                         If CBool(TJK = 0) Then
 
@@ -413,7 +413,7 @@ Partial Public Class maincad
 
                 Next i
                 If TJK Then
-                    iny.ScaleTransform(1, -1)
+                    CanvasGraphics.ScaleTransform(1, -1)
 
                     shu = 500
 
@@ -430,17 +430,17 @@ Partial Public Class maincad
 
                     xx(1) = Int(txx)
                     xx(2) = Int(tyy)
-                    stri = iny.MeasureString(zzz, drawFont, 3000, drawFormat)
+                    stri = CanvasGraphics.MeasureString(zzz, drawFont, 3000, drawFormat)
                     drawLocation.X = xx(1) - Round(stri.Width / 2, 0)
                     drawLocation.Y = -xx(2) - Round(stri.Height / 2, 0)
-                    iny.DrawString(zzz, drawFont, sb, drawLocation)
+                    CanvasGraphics.DrawString(zzz, drawFont, sb, drawLocation)
 
-                    iny.ScaleTransform(1, -1)
+                    CanvasGraphics.ScaleTransform(1, -1)
 
                     If 床剛性認識番号表示ToolStripMenuItem.Checked = True Then
                         zzz = repi
 
-                        iny.ScaleTransform(1, -1)
+                        CanvasGraphics.ScaleTransform(1, -1)
 
                         shu = 400
 
@@ -457,12 +457,12 @@ Partial Public Class maincad
                         xx(1) = Int(txx)
                         xx(2) = Int(tyy)
 
-                        stri = iny.MeasureString(zzz, drawFont, 3000, drawFormat)
+                        stri = CanvasGraphics.MeasureString(zzz, drawFont, 3000, drawFormat)
                         drawLocation.X = xx(1) + 500
                         drawLocation.Y = -xx(2) - Round(stri.Height / 2, 0)
 
-                        iny.DrawString(zzz, drawFont, System.Drawing.Brushes.Red, drawLocation)
-                        iny.ScaleTransform(1, -1)
+                        CanvasGraphics.DrawString(zzz, drawFont, System.Drawing.Brushes.Red, drawLocation)
+                        CanvasGraphics.ScaleTransform(1, -1)
                     End If
                 End If
             Next

@@ -7,9 +7,9 @@ Partial Public Class maincad
     '-------------------------------------
     '   床伏図の描画
     '-------------------------------------
-    Private Sub tjt()
+    Private Sub DrawYukaFuseZu()
         ' Draws every floor area of the current storey as a filled polygon with an outline. The
-        ' corners of each area are collected from CadData rows, then drawn through iny. An area
+        ' corners of each area are collected from CadData rows, then drawn through CanvasGraphics. An area
         ' with fewer than 3 corners or more than 30 is not drawn.
         Dim i As Integer
         Dim j As Integer
@@ -607,10 +607,10 @@ Partial Public Class maincad
                         ' outline that crosses or overlaps itself is filled solid. Alternate would
                         ' leave every other overlapping region empty. The fill comes before the
                         ' outline so that the grey edge is painted on top and stays visible.
-                        Me.iny.FillPolygon(buf1, tp, System.Drawing.Drawing2D.FillMode.Winding)
+                        Me.CanvasGraphics.FillPolygon(buf1, tp, System.Drawing.Drawing2D.FillMode.Winding)
                         ' DrawPolygon joins the last point back to the first, so the outline
                         ' closes without the first corner being repeated in CadData.
-                        Me.iny.DrawPolygon(myPen, tp)
+                        Me.CanvasGraphics.DrawPolygon(myPen, tp)
                     End If
 ' The label sits before Next i, so a jump here from inside the j loop abandons that loop and goes
 ' on with the next area number.

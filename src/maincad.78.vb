@@ -2,12 +2,12 @@ Partial Public Class maincad
     Inherits Form
 
     ''' <summary>
-    ''' Draws every floor area of storey mh.Kaisu onto iny. An area is the set of CadData rows whose
+    ''' Draws every floor area of storey mh.Kaisu onto CanvasGraphics. An area is the set of CadData rows whose
     ''' column 0 is 500, column 8 is the storey and column 9 is the area number. Those rows are used
     ''' as vertices in row order. An area with fewer than three or more than thirty vertices draws
     ''' nothing, not even its label.
     ''' </summary>
-    Private Sub tly()
+    Private Sub DrawTakakuYukaAreas()
         Dim k As Integer
         Dim fWaterDistanse As Integer
         Dim fx, fy As Single
@@ -75,7 +75,7 @@ Partial Public Class maincad
                         ' from the area's first matching row only. Later rows contribute nothing
                         ' but their coordinates.
                         If CadnoIdx = 1 Then
-                            ipi = mh.CadData(j, 5)
+                            RoomLabelText = mh.CadData(j, 5)
                             ' This is written to shared state for each area, so after the loop it
                             ' holds the value from the last area that had at least one row.
                             mh.SitumeiHyoji = mh.CadData(j, 14)
@@ -629,7 +629,7 @@ Partial Public Class maincad
                         End If
                         ' Winding keeps regions filled where the outline wraps more than once in
                         ' the same direction. Alternate would leave those regions empty.
-                        iny.FillPolygon(sBrush, pp, Drawing2D.FillMode.Winding)
+                        CanvasGraphics.FillPolygon(sBrush, pp, Drawing2D.FillMode.Winding)
                     End If
                     ' RGB builds an OLE colour value, and FromOle reads it back with the same red,
                     ' green and blue. The outline and the room name share this colour.
@@ -637,7 +637,7 @@ Partial Public Class maincad
                     sPen = New Pen(ColorTranslator.FromOle(RGB(&H33, 0, &HCC)))
 
                     ' The outline is drawn whether or not the fill option is on.
-                    iny.DrawPolygon(sPen, pp)
+                    CanvasGraphics.DrawPolygon(sPen, pp)
 
                     If 部屋名表示ToolStripMenuItem.Checked Then
                         ' A value of 1 in column 14 of the area's first row hides that area's
@@ -648,21 +648,21 @@ Partial Public Class maincad
                             ' restores the transform. Because errors resume at the next statement,
                             ' that restore still runs if measuring or drawing fails, and later
                             ' areas are not drawn mirrored.
-                            iny.ScaleTransform(1, -1)
+                            CanvasGraphics.ScaleTransform(1, -1)
                             sBrush.Dispose()
                             sBrush = New SolidBrush(ColorTranslator.FromOle(RGB(&H33, 0, &HCC)))
                             ' The measurement allows at most 3000 units of width, so a longer name
                             ' is measured as wrapped.
-                            sSz = iny.MeasureString(ipi, sFont, 3000, sf)
+                            sSz = CanvasGraphics.MeasureString(RoomLabelText, sFont, 3000, sf)
                             ' The name is centred on the label point. For example, a width of 900
                             ' at fx = 5000 gives ptx = 5000 - 450 = 4550. Math.Round with 0 digits
                             ' rounds halves to even, so 450.5 becomes 450.
                             ptx = fx - Math.Round(sSz.Width / 2, 0)
                             pty = -fy - Math.Round(sSz.Height / 2, 0)
-                            iny.DrawString(ipi, sFont, sBrush, ptx, pty)
+                            CanvasGraphics.DrawString(RoomLabelText, sFont, sBrush, ptx, pty)
                             ' This undoes the flip above. The two calls must stay paired, because
-                            ' each ScaleTransform multiplies into iny's current transform.
-                            iny.ScaleTransform(1, -1)
+                            ' each ScaleTransform multiplies into CanvasGraphics's current transform.
+                            CanvasGraphics.ScaleTransform(1, -1)
                         End If
                     End If
                 End If

@@ -63,7 +63,7 @@ Partial Public Class maincad
 
             '選択処理
             For m = 1 To ma.mh.ItijiTakakuYukaCount
-                ' Restart the vertex count for each room. ipi, ix, jy and SitumeiHyoji are not
+                ' Restart the vertex count for each room. RoomLabelText, ix, jy and SitumeiHyoji are not
                 ' reset, but they are only used when this room reaches at least 3 vertices, and by
                 ' then row 1 has replaced them.
                 k = 0
@@ -92,7 +92,7 @@ Partial Public Class maincad
                         ' Only the first matching row supplies the name, the hide flag and the
                         ' label point. The same columns on the room's later rows are ignored.
                         If k = 1 Then
-                            ipi = imz(n, 5)
+                            RoomLabelText = imz(n, 5)
 
                             ' This is written into shared ma.mh state, so after the method returns
                             ' it holds the value from the last room that had a matching row.
@@ -643,10 +643,10 @@ Partial Public Class maincad
                     ' Winding fill (non-zero rule) fills every area the outline encloses,
                     ' including overlapping parts of a self-crossing outline. Alternate would
                     ' leave those overlaps as holes.
-                    iny.FillPolygon(B, Kb, Drawing2D.FillMode.Winding)
+                    CanvasGraphics.FillPolygon(B, Kb, Drawing2D.FillMode.Winding)
 
                     ' The edge is drawn after the fill so the fill does not paint over it.
-                    iny.DrawPolygon(pen1, Kb)
+                    CanvasGraphics.DrawPolygon(pen1, Kb)
 
                     ' The menu switch applies to all rooms. The per-room flag below can only hide
                     ' a name further, never show one the menu hides.
@@ -661,7 +661,7 @@ Partial Public Class maincad
                         ' coordinates, so the label's y is passed negated below. This call and the
                         ' one at 615 must stay paired; otherwise every later room and label would
                         ' be drawn mirrored.
-                        iny.ScaleTransform(1, -1)
+                        CanvasGraphics.ScaleTransform(1, -1)
 
                         ' The text shares the edge colour. B is left holding this brush
                         ' afterwards, which 596 relies on replacing.
@@ -669,7 +669,7 @@ Partial Public Class maincad
                         B = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255)))
                         ' The width limit of 3000 makes longer names wrap onto more lines. The
                         ' height then grows and the centring below follows it.
-                        sze = iny.MeasureString(ipi, da, 3000, sf1)
+                        sze = CanvasGraphics.MeasureString(RoomLabelText, da, 3000, sf1)
 
                         Dim cx As Single, cy As Single
                         ' Centres the text on the label point. For example, a 400 × 120 name at
@@ -680,12 +680,12 @@ Partial Public Class maincad
                         ' The y is negated to match the mirror applied at 604.
                         cy = -jy - Math.Round(sze.Height / 2, 0)
 
-                        ' ipi is converted to the string that DrawString receives.
-                        iny.DrawString(ipi, da, B, cx, cy)
+                        ' RoomLabelText is converted to the string that DrawString receives.
+                        CanvasGraphics.DrawString(RoomLabelText, da, B, cx, cy)
 
                         ' Undoes the mirror from 604, restoring the transform used for the
                         ' polygons.
-                        iny.ScaleTransform(1, -1)
+                        CanvasGraphics.ScaleTransform(1, -1)
 
 ' Reached when the room's name is hidden. It stays inside the menu If, so only the mirror-free
 ' path jumps here.

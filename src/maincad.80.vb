@@ -2,12 +2,12 @@ Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Fills and outlines the selected floor area on iny, then may write its name centred on its
+    ''' Fills and outlines the selected floor area on CanvasGraphics, then may write its name centred on its
     ''' label point. Corners come from imz when WorkStyle is 4 or 5 and there is a selection,
     ''' otherwise from matching rows of ma.mh.CadData. Only areas with 3 to 30 corners are drawn;
     ''' any other count draws nothing.
     ''' </summary>
-    Private Sub thv()
+    Private Sub DrawSelectedTakakuYuka()
         Dim i As Integer, j As Integer
         ' Rows 1 to 30 hold one corner each, with x in column 1 and y in column 2. Row 0 is not
         ' used, and 30 is the highest row the corner count can reach.
@@ -23,7 +23,7 @@ Partial Public Class maincad
             Size = Fix(Size * 0.04 / ma.mh.scaleFactor)
         End If
 
-        ' This Font constructor takes Size in points, and the transform on iny still scales the
+        ' This Font constructor takes Size in points, and the transform on CanvasGraphics still scales the
         ' drawn text.
         Dim kt As Font = New Font(ma.ml.Ό(), Math.Max(1, Size), FontStyle.Regular)
 
@@ -81,11 +81,11 @@ Partial Public Class maincad
                         b(SonzaiflgY, j) = Int(Val(imz(i, j)))
                     Next j
                     ' Only the first row supplies the label text, the label flag and the label
-                    ' point; later rows add corners only. ipi and ma.mh.SitumeiHyoji are not
+                    ' point; later rows add corners only. RoomLabelText and ma.mh.SitumeiHyoji are not
                     ' locals, so these values stay set after the method returns. If no row is
                     ' read, they keep whatever they held before.
                     If SonzaiflgY = 1 Then
-                        ipi = imz(i, 5)
+                        RoomLabelText = imz(i, 5)
                         ma.mh.SitumeiHyoji = imz(i, 14)
                         Px = imz(i, 12)
                         Py = imz(i, 13)
@@ -110,7 +110,7 @@ Partial Public Class maincad
                         Next j
                         ' The first matching row supplies the label data, as in the imz branch.
                         If SonzaiflgY = 1 Then
-                            ipi = ma.mh.CadData(i, 5)
+                            RoomLabelText = ma.mh.CadData(i, 5)
                             ma.mh.SitumeiHyoji = ma.mh.CadData(i, 14)
                             Px = ma.mh.CadData(i, 12)
                             Py = ma.mh.CadData(i, 13)
@@ -677,11 +677,11 @@ Partial Public Class maincad
 
                 ' Winding fills every region the outline encloses, including parts where the
                 ' outline crosses itself. Alternate would leave those overlapping parts unfilled.
-                iny.FillPolygon(kb, SidePoint2, System.Drawing.Drawing2D.FillMode.Winding)
+                CanvasGraphics.FillPolygon(kb, SidePoint2, System.Drawing.Drawing2D.FillMode.Winding)
                 ' The outline is drawn after the fill so the fill cannot cover it. DrawPolygon
                 ' joins the last corner back to the first, so the first corner is not repeated in
                 ' the array.
-                iny.DrawPolygon(p2, SidePoint2)
+                CanvasGraphics.DrawPolygon(p2, SidePoint2)
 
                 ' With the menu item unchecked, the method ends after the outline. The area is
                 ' still drawn but gets no label.
@@ -697,8 +697,8 @@ Partial Public Class maincad
                     ' Flips the y axis for the label only. The text is placed at -Py in the
                     ' flipped space, which lands on Py in the previous coordinates. The second
                     ' ScaleTransform(1, -1) after DrawString undoes this, so the two calls must
-                    ' stay paired or everything drawn later on iny is mirrored.
-                    iny.ScaleTransform(1, -1)
+                    ' stay paired or everything drawn later on CanvasGraphics is mirrored.
+                    CanvasGraphics.ScaleTransform(1, -1)
 
                     ' The label uses the same magenta as the outline. kb is replaced here, so the
                     ' fill brush is not used after this point.
@@ -706,7 +706,7 @@ Partial Public Class maincad
                     kb = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255)))
                     ' 3000 is the maximum layout width given to MeasureString. The text is
                     ' measured with kt, the same font used to draw it.
-                    stringSize = iny.MeasureString(ipi, kt, 3000, fmt)
+                    stringSize = CanvasGraphics.MeasureString(RoomLabelText, kt, 3000, fmt)
                     ' Centres the text horizontally on Px. Example: Px = 1000 and a measured width
                     ' of 181 give Math.Round(90.5, 0) = 90, because midpoints round to even, so
                     ' TextX = 910.
@@ -715,8 +715,8 @@ Partial Public Class maincad
                     ' -Py to centre the text vertically. Example: Py = 2000 and a height of 60
                     ' give TextY = -2030.
                     TextY = CSng(-Py - Math.Round(stringSize.Height / 2, 0))
-                    iny.DrawString(ipi, kt, kb, TextX, TextY)
-                    iny.ScaleTransform(1, -1)
+                    CanvasGraphics.DrawString(RoomLabelText, kt, kb, TextX, TextY)
+                    CanvasGraphics.ScaleTransform(1, -1)
                 End If
             End If
         End If

@@ -10,7 +10,7 @@ Partial Public Class maincad
     ''' mh.柱負担面積作図Chk, the polygon is filled by type, or outlined in red with its area printed near
     ''' a label point. Nothing is drawn when either count is below 1.
     ''' </summary>
-    Private Sub thw()
+    Private Sub DrawKobetuHasiraHutanAreas()
         Dim Flr As Integer
         Dim X, Y, X0, Y0 As Single
         Dim St As String
@@ -83,7 +83,7 @@ Partial Public Class maincad
                             ' The area gets 0.09 added before it is cut to one decimal. So 12.34
                             ' gives Fix(123.4 + 0.9) / 10 = 12.4, while 12.30 gives Fix(123.9) /
                             ' 10 = 12.3. The result is then formatted with ml.areaFormat().
-                            ipi = Format(Fix(Val(mh.HasiraHutanData(H, 5)) * 10 + 0.9) / 10, ml.areaFormat())
+                            RoomLabelText = Format(Fix(Val(mh.HasiraHutanData(H, 5)) * 10 + 0.9) / 10, ml.areaFormat())
                         End If
                     End If
                 Next H
@@ -164,23 +164,23 @@ Partial Public Class maincad
                         ' Winding fill covers the whole enclosed area, even where the corner order
                         ' makes the outline cross itself. Alternate fill would leave the
                         ' overlapping parts empty.
-                        iny.FillPolygon(TouchiBrush, Points, FillMode.Winding)
+                        CanvasGraphics.FillPolygon(TouchiBrush, Points, FillMode.Winding)
                     Else
                         ' A fresh pen is made for each outlined group. The width of 50 is in the
                         ' same drawing units as the corner coordinates.
                         GaikakuPen.Dispose()
                         GaikakuPen = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
                         GaikakuPen.Width = 50
-                        iny.DrawPolygon(GaikakuPen, Points)
+                        CanvasGraphics.DrawPolygon(GaikakuPen, Points)
                         ' Flipping the Y axis keeps the text from being drawn mirrored, because
                         ' the plan is drawn with Y reversed against text. This flip must be undone
                         ' by the one after DrawString; otherwise all later drawing stays flipped.
-                        iny.ScaleTransform(1, -1)
+                        CanvasGraphics.ScaleTransform(1, -1)
                         TouchiBrush.Dispose()
                         TouchiBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
                         ' The text is measured with the label font and a layout width of 3000. Its
                         ' size is used to centre the label on the point read from field 6.
-                        sz = iny.MeasureString(ipi, gtf, 3000, sf1)
+                        sz = CanvasGraphics.MeasureString(RoomLabelText, gtf, 3000, sf1)
                         ' This centres the text horizontally on X0. For example, text 800 wide at
                         ' X0 = 5000 starts at X = 4600.
                         X = X0 - Math.Round(sz.Width / 2, 0)
@@ -188,10 +188,10 @@ Partial Public Class maincad
                         ' centred on it, then moved 250 units along the flipped axis. For example,
                         ' text 300 tall with Y0 = 2000 gives Y = -2000 - 150 + 250 = -1900.
                         Y = -Y0 - Math.Round(sz.Height / 2, 0) + 250
-                        iny.DrawString(ipi, gtf, TouchiBrush, X, Y)
+                        CanvasGraphics.DrawString(RoomLabelText, gtf, TouchiBrush, X, Y)
                         ' A second ScaleTransform(1, -1) cancels the first and restores the
                         ' transform for the next group and for any drawing after this method.
-                        iny.ScaleTransform(1, -1)
+                        CanvasGraphics.ScaleTransform(1, -1)
                     End If
                 End If
 ' This label is reached after a group is drawn, after a group with too few corners, and after the

@@ -7,7 +7,7 @@ Partial Public Class maincad
     ''' is 14, column 8 equals mh.Kaisu, column 9 equals yukai and column 6 equals
     ''' mh.YukaKukakuHoko. If YukaKukakuHoko is neither 1 nor 2, nothing is drawn.
     ''' </summary>
-    Private Sub tlu()
+    Private Sub DrawYukaKukakuLines()
         Dim ishu(4) As Integer
         Dim ftn As Font
         Dim linei, yukai, hati, hatiwk, FontSize As Integer
@@ -77,7 +77,7 @@ Partial Public Class maincad
                             ' values used for the box.
                             ishu(hatiwk) = Int(Val(mh.CadData(linei, hatiwk)))
                         Next
-                        iny.DrawLine(Pen1, ishu(1), ishu(2), ishu(3), ishu(4))
+                        CanvasGraphics.DrawLine(Pen1, ishu(1), ishu(2), ishu(3), ishu(4))
                         ' hati stays 0 until the first matching row of this zone, which seeds the
                         ' box. Later rows only widen it. For example, rows (0,0)-(1000,0) and
                         ' (1000,2000)-(1000,0) give x 0..1000 and y 0..2000.
@@ -142,7 +142,7 @@ Partial Public Class maincad
                         For hatiwk = 1 To 4
                             ishu(hatiwk) = Int(Val(mh.CadData(linei, hatiwk)))
                         Next
-                        iny.DrawLine(Pen1, ishu(1), ishu(2), ishu(3), ishu(4))
+                        CanvasGraphics.DrawLine(Pen1, ishu(1), ishu(2), ishu(3), ishu(4))
                         If hati = 0 Then
                             If Val(mh.CadData(linei, 1)) <= Val(mh.CadData(linei, 3)) Then
                                 mh.wxx1 = Val(mh.CadData(linei, 1)) : mh.wxx2 = Val(mh.CadData(linei, 3)) : Else : mh.wxx2 = Val(mh.CadData(linei, 1)) : mh.wxx1 = Val(mh.CadData(linei, 3))
@@ -176,7 +176,7 @@ Partial Public Class maincad
                     ' Flipping y here and flipping back after DrawString keeps the label from
                     ' being mirrored. Both calls must stay paired, or every later drawing is left
                     ' upside down.
-                    iny.ScaleTransform(1.0F, -1.0F)
+                    CanvasGraphics.ScaleTransform(1.0F, -1.0F)
                     FontSize = 500
                     If mh.scaleFactor > 0.04 Then
                         FontSize = Math.Max(1, Fix(FontSize * 0.04 / mh.scaleFactor))
@@ -190,7 +190,7 @@ Partial Public Class maincad
                     ishu(2) = Int((Val(mh.wyy1) + Val(mh.wyy2)) / 2)
                     ' Text wider than 3000 units wraps, which also changes the height used for
                     ' vertical centring.
-                    txtSize = iny.MeasureString(mojiretu, ftn, 3000, objTextFormat)
+                    txtSize = CanvasGraphics.MeasureString(mojiretu, ftn, 3000, objTextFormat)
                     ' Math.Round with 0 digits rounds midpoints to even, so 2.5 becomes 2 and 3.5
                     ' becomes 4.
                     xvv = ishu(1) - Math.Round(txtSize.Width / 2, 0)
@@ -198,8 +198,8 @@ Partial Public Class maincad
                     ' zone's real centre while its glyphs stay upright. Half the measured height
                     ' is then subtracted to centre it vertically.
                     yvv = -ishu(2) - Math.Round(txtSize.Height / 2, 0)
-                    iny.DrawString(mojiretu, ftn, SolidBrush1, xvv, yvv)
-                    iny.ScaleTransform(1.0F, -1.0F)
+                    CanvasGraphics.DrawString(mojiretu, ftn, SolidBrush1, xvv, yvv)
+                    CanvasGraphics.ScaleTransform(1.0F, -1.0F)
                 End If
             Next
 
@@ -221,7 +221,7 @@ Partial Public Class maincad
                         For hatiwk = 1 To 4
                             ishu(hatiwk) = Int(Val(mh.CadData(linei, hatiwk)))
                         Next
-                        iny.DrawLine(Pen1, ishu(1), ishu(2), ishu(3), ishu(4))
+                        CanvasGraphics.DrawLine(Pen1, ishu(1), ishu(2), ishu(3), ishu(4))
                         If hati = 0 Then
                             If Val(mh.CadData(linei, 1)) <= Val(mh.CadData(linei, 3)) Then
                                 mh.wxx1 = Val(mh.CadData(linei, 1)) : mh.wxx2 = Val(mh.CadData(linei, 3)) : Else : mh.wxx2 = Val(mh.CadData(linei, 1)) : mh.wxx1 = Val(mh.CadData(linei, 3))
@@ -259,7 +259,7 @@ Partial Public Class maincad
                         For hatiwk = 1 To 4
                             ishu(hatiwk) = Int(Val(mh.CadData(linei, hatiwk)))
                         Next
-                        iny.DrawLine(Pen1, ishu(1), ishu(2), ishu(3), ishu(4))
+                        CanvasGraphics.DrawLine(Pen1, ishu(1), ishu(2), ishu(3), ishu(4))
                         If hati = 0 Then
                             If Val(mh.CadData(linei, 1)) <= Val(mh.CadData(linei, 3)) Then
                                 mh.wxx1 = Val(mh.CadData(linei, 1)) : mh.wxx2 = Val(mh.CadData(linei, 3)) : Else : mh.wxx2 = Val(mh.CadData(linei, 1)) : mh.wxx1 = Val(mh.CadData(linei, 3))
@@ -293,7 +293,7 @@ Partial Public Class maincad
                 If hati <> 0 Then
                     ' The y axis is flipped here and restored after DrawString, as in the first
                     ' pass.
-                    iny.ScaleTransform(1.0F, -1.0F)
+                    CanvasGraphics.ScaleTransform(1.0F, -1.0F)
                     FontSize = 500
                     If mh.scaleFactor > 0.04 Then
                         FontSize = Math.Max(1, Fix(FontSize * 0.04 / mh.scaleFactor))
@@ -303,11 +303,11 @@ Partial Public Class maincad
 
                     ishu(1) = Int((Val(mh.wxx1) + Val(mh.wxx2)) / 2)
                     ishu(2) = Int((Val(mh.wyy1) + Val(mh.wyy2)) / 2)
-                    txtSize = iny.MeasureString(mojiretu, ftn, 3000, objTextFormat)
+                    txtSize = CanvasGraphics.MeasureString(mojiretu, ftn, 3000, objTextFormat)
                     xvv = ishu(1) - Math.Round(txtSize.Width / 2, 0)
                     yvv = -ishu(2) - Math.Round(txtSize.Height / 2, 0)
-                    iny.DrawString(mojiretu, ftn, SolidBrush1, xvv, yvv)
-                    iny.ScaleTransform(1.0F, -1.0F)
+                    CanvasGraphics.DrawString(mojiretu, ftn, SolidBrush1, xvv, yvv)
+                    CanvasGraphics.ScaleTransform(1.0F, -1.0F)
                 End If
             Next
         End If

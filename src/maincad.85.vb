@@ -7,7 +7,7 @@ Partial Public Class maincad
     ''' the current storey (column 8 equal to Kaisu). Lines belong to the same area when column 9
     ''' holds the same area number.
     ''' </summary>
-    Private Sub tmt()
+    Private Sub DrawRectTriFloorAreas()
         Dim kaku2X(4) As Integer
         Dim kaku3X(3) As Integer
         Dim kaku3Y(3) As Integer
@@ -135,32 +135,32 @@ Partial Public Class maincad
                             ' The fill depends on the menu item, but the outline below is always
                             ' drawn.
                             If 床入力時塗床表示ToolStripMenuItem.Checked Then
-                                Me.iny.FillRectangle(bu1, r1)
+                                Me.CanvasGraphics.FillRectangle(bu1, r1)
                             End If
 
                             bu1.Dispose()
                             bu1 = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
                             hdn1.Dispose()
                             hdn1 = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
-                            Me.iny.DrawRectangle(hdn1, r1)
+                            Me.CanvasGraphics.DrawRectangle(hdn1, r1)
 
                             If mh.CadData(i, 5) = 1 Then
                                 strr = ml.ҹ()
                                 ' Flips the y axis so the text is not drawn mirrored. The second
                                 ' ScaleTransform(1, -1) after DrawString restores the transform,
                                 ' so the two calls must stay paired.
-                                Me.iny.ScaleTransform(1, -1)
+                                Me.CanvasGraphics.ScaleTransform(1, -1)
 
                                 kaku2X(1) = Int(((Val((mh.wxx1)) + Val((mh.wxx2))) / 2))
                                 kaku2X(2) = Int(((Val((mh.wyy1)) + Val((mh.wyy2))) / 2))
-                                ss = Me.iny.MeasureString(strr, Fnt, 3000, ssf)
+                                ss = Me.CanvasGraphics.MeasureString(strr, Fnt, 3000, ssf)
                                 nx = kaku2X(1) - System.Math.Round(ss.Width / 2, 0)
                                 ' y is negated because the flip maps the point y to -y.
                                 ' Subtracting half the measured size centres the text on the box
                                 ' centre.
                                 ny = -kaku2X(2) - System.Math.Round(ss.Height / 2, 0)
-                                Me.iny.DrawString(strr, Fnt, bu1, nx, ny)
-                                Me.iny.ScaleTransform(1, -1)
+                                Me.CanvasGraphics.DrawString(strr, Fnt, bu1, nx, ny)
+                                Me.CanvasGraphics.ScaleTransform(1, -1)
                             End If
 
                         End If
@@ -219,15 +219,15 @@ Partial Public Class maincad
                             End If
                             ' Triangles are always filled, whatever the state of the fill menu
                             ' item.
-                            Me.iny.FillPolygon(bu1, pnts, FillMode.Winding)
+                            Me.CanvasGraphics.FillPolygon(bu1, pnts, FillMode.Winding)
 
                             hdn1.Dispose()
                             hdn1 = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
-                            Me.iny.DrawPolygon(hdn1, pnts)
+                            Me.CanvasGraphics.DrawPolygon(hdn1, pnts)
 
                             If mh.CadData(j, 5) = 1 Then
                                 strr = ml.ҹ()
-                                Me.iny.ScaleTransform(1, -1)
+                                Me.CanvasGraphics.ScaleTransform(1, -1)
 
                                 bu1.Dispose()
                                 bu1 = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
@@ -236,11 +236,11 @@ Partial Public Class maincad
                                 ' (0,0), (300,0) and (0,300) give (100,100).
                                 kaku3X(0) = Int(((Val((ios(0))) + Val((ios(1))) + Val((ios(2)))) / 3))
                                 kaku3Y(0) = Int(((Val((iot(0))) + Val((iot(1))) + Val((iot(2)))) / 3))
-                                ss = Me.iny.MeasureString(strr, Fnt, 3000, ssf)
+                                ss = Me.CanvasGraphics.MeasureString(strr, Fnt, 3000, ssf)
                                 nx = kaku3X(0) - System.Math.Round(ss.Width / 2, 0)
                                 ny = -kaku3Y(0) - System.Math.Round(ss.Height / 2, 0)
-                                Me.iny.DrawString(strr, Fnt, bu1, nx, ny)
-                                Me.iny.ScaleTransform(1, -1)
+                                Me.CanvasGraphics.DrawString(strr, Fnt, bu1, nx, ny)
+                                Me.CanvasGraphics.ScaleTransform(1, -1)
                             End If
 
                         End If
@@ -257,7 +257,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Draws every area edge (type 21 or 51) of the current storey as a grey dotted line.
     ''' </summary>
-    Private Sub tmu()
+    Private Sub DrawFloorAreaEdgesDotted()
         Dim i As Integer
         Dim j As Integer
         Dim line3(4) As Integer
@@ -279,7 +279,7 @@ Partial Public Class maincad
                     line3(j) = Int(Val((mh.CadData(i, j))))
                 Next
                 dpn.DashStyle = System.Drawing.Drawing2D.DashStyle.Dot
-                Me.iny.DrawLine(dpn, line3(1), line3(2), line3(3), line3(4))
+                Me.CanvasGraphics.DrawLine(dpn, line3(1), line3(2), line3(3), line3(4))
             End If
         Next
         dpn.Dispose()
@@ -287,7 +287,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Draws the wall lines (type 11) of the current storey in red, 60 units wide.
     ''' </summary>
-    Private Sub tmv()
+    Private Sub DrawJogaiKeijoRed()
         Dim i As Integer
         Dim j As Integer
         Dim line3(4) As Integer
@@ -307,7 +307,7 @@ Partial Public Class maincad
                 For j = 1 To 4
                     line3(j) = Int(Val((mh.CadData(i, j))))
                 Next
-                Me.iny.DrawLine(dpn, line3(1), line3(2), line3(3), line3(4))
+                Me.CanvasGraphics.DrawLine(dpn, line3(1), line3(2), line3(3), line3(4))
             End If
         Next
         dpn.Dispose()
@@ -315,9 +315,9 @@ Partial Public Class maincad
 
     ''' <summary>
     ''' Draws the wall lines of the current storey 40 units wide, in the same pale colour as the
-    ''' initial area brush in tmt.
+    ''' initial area brush in DrawRectTriFloorAreas.
     ''' </summary>
-    Private Sub tmw()
+    Private Sub DrawJogaiKeijoPale()
         Dim i As Integer, ii As Integer
         Dim line3(4) As Integer
         Dim dpn As Pen
@@ -336,7 +336,7 @@ Partial Public Class maincad
                 For ii = 1 To 4
                     line3(ii) = Int(Val((mh.CadData(i, ii))))
                 Next
-                Me.iny.DrawLine(dpn, line3(1), line3(2), line3(3), line3(4))
+                Me.CanvasGraphics.DrawLine(dpn, line3(1), line3(2), line3(3), line3(4))
             End If
         Next
         dpn.Dispose()
@@ -344,7 +344,7 @@ Partial Public Class maincad
     ''' <summary>
     ''' Draws the wall lines of the current storey in white.
     ''' </summary>
-    Private Sub tmx()
+    Private Sub DrawJogaiKeijoWhite()
         Dim i As Integer, ii As Integer
         Dim line3(4) As Integer
         Dim dpn As Pen
@@ -368,13 +368,13 @@ Partial Public Class maincad
                 For ii = 1 To 4
                     line3(ii) = Int(Val((mh.CadData(i, ii))))
                 Next
-                Me.iny.DrawLine(dpn, line3(1), line3(2), line3(3), line3(4))
+                Me.CanvasGraphics.DrawLine(dpn, line3(1), line3(2), line3(3), line3(4))
             End If
         Next
         dpn.Dispose()
     End Sub
 
-    Private Sub tnf()
+    Private Sub DrawJogaiKeijoOfChosenStorey()
         Dim i As Integer, ii As Integer, k As Integer
         Dim line3(4) As Integer
         Dim dpn As Pen
@@ -406,7 +406,7 @@ Partial Public Class maincad
                 For ii = 1 To 4
                     line3(ii) = Int(Val((mh.CadData(i, ii))))
                 Next
-                Me.iny.DrawLine(dpn, line3(1), line3(2), line3(3), line3(4))
+                Me.CanvasGraphics.DrawLine(dpn, line3(1), line3(2), line3(3), line3(4))
             End If
         Next
         dpn.Dispose()

@@ -5,7 +5,7 @@ Partial Public Class maincad
 #Disable Warning BC42105 ' 関数はすべてのコード パスの値を返しません
 #Disable Warning BC42105 ' 関数はすべてのコード パスの値を返しません
 
-    Private Sub tng()
+    Private Sub DrawNanameSinNumbers()
 
         Dim x, y As Integer
         Dim inPen As New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 255)))
@@ -38,23 +38,23 @@ Partial Public Class maincad
                 inBuff(y) = Int(Val(mh.NanameSinData(x, y)))
             Next y
             inPen.Width = 80
-            iny.DrawLine(inPen, inBuff(1), inBuff(2), inBuff(3), inBuff(4))
+            CanvasGraphics.DrawLine(inPen, inBuff(1), inBuff(2), inBuff(3), inBuff(4))
             inStr = CStr(x)
             ' The y axis is flipped here and flipped back after DrawString, so the number is not
             ' drawn upside down. The two ScaleTransform calls must stay paired, and the label's y
             ' is negated to match the flipped axis.
-            iny.ScaleTransform(1, -1)
+            CanvasGraphics.ScaleTransform(1, -1)
 
             ' The line is drawn before inBuff(0) and inBuff(1) are reused for its midpoint. Moving
             ' this step above DrawLine would move the line's start point. Example: a line from
             ' (100,200) to (301,400) gives a label centre of (200,300).
             inBuff(0) = Int((Val(mh.NanameSinData(x, 1)) + Val(mh.NanameSinData(x, 3))) / 2)
             inBuff(1) = Int((Val(mh.NanameSinData(x, 2)) + Val(mh.NanameSinData(x, 4))) / 2)
-            iyoSize = iny.MeasureString(inStr, inFont, 3000, popFormat)
+            iyoSize = CanvasGraphics.MeasureString(inStr, inFont, 3000, popFormat)
             ipx = CSng(inBuff(0) - Math.Round(iyoSize.Width / 2, 0))
             ipy = CSng(-inBuff(1) - Math.Round(iyoSize.Height / 2, 0))
-            iny.DrawString(inStr, inFont, inBrush, ipx, ipy)
-            iny.ScaleTransform(1, -1)
+            CanvasGraphics.DrawString(inStr, inFont, inBrush, ipx, ipy)
+            CanvasGraphics.ScaleTransform(1, -1)
         Next
         ReleaseDrawTools(inPen, inBrush, inFont, popFormat)
 
@@ -169,11 +169,11 @@ Partial Public Class maincad
                             inBuff(3) = Int(Val(mh.wxx2))
                             inBuff(4) = Int(Val(mh.wyy2))
                             ' The label value comes from column 5 of the fourth matching line.
-                            ipi = Format(mh.CadData(x, 5), ml.lmt())
+                            RoomLabelText = Format(mh.CadData(x, 5), ml.lmt())
                             If 床入力時塗床表示ToolStripMenuItem.Checked Then
                                 inBrush.Dispose()
                                 inBrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(245, 255, 255)))
-                                iny.FillRectangle(inBrush, ipRec)
+                                CanvasGraphics.FillRectangle(inBrush, ipRec)
                             Else
 
                                 inPen.Dispose()
@@ -182,27 +182,27 @@ Partial Public Class maincad
                                 inPen.Width = 30
                                 ' The two dashed diagonals run corner to corner and form a cross
                                 ' over the area.
-                                iny.DrawLine(inPen, inBuff(1), inBuff(2), inBuff(3), inBuff(4))
-                                iny.DrawLine(inPen, inBuff(1), inBuff(4), inBuff(3), inBuff(2))
+                                CanvasGraphics.DrawLine(inPen, inBuff(1), inBuff(2), inBuff(3), inBuff(4))
+                                CanvasGraphics.DrawLine(inPen, inBuff(1), inBuff(4), inBuff(3), inBuff(2))
                             End If
                             inPen.Dispose()
                             inPen = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0)))
                             inPen.DashStyle = Drawing2D.DashStyle.Solid
                             inPen.Width = 30
-                            iny.DrawRectangle(inPen, ipRec)
-                            iny.ScaleTransform(1, -1)
+                            CanvasGraphics.DrawRectangle(inPen, ipRec)
+                            CanvasGraphics.ScaleTransform(1, -1)
 
                             inBrush.Dispose()
                             inBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
 
-                            ipi = ml.oux() + ipi
-                            iyoSize = iny.MeasureString(ipi, inFont, 3000, soloPopFormat)
+                            RoomLabelText = ml.oux() + RoomLabelText
+                            iyoSize = CanvasGraphics.MeasureString(RoomLabelText, inFont, 3000, soloPopFormat)
                             ' Int truncates the centre before half the text size is taken off,
                             ' which centres the label.
                             ipx = CSng(Int((Val(mh.wxx1) + Val(mh.wxx2)) / 2) - Math.Round(iyoSize.Width / 2, 0))
                             ipy = CSng(-Int((Val(mh.wyy1) + Val(mh.wyy2)) / 2) - Math.Round(iyoSize.Height / 2, 0))
-                            iny.DrawString(ipi, inFont, inBrush, ipx, ipy)
-                            iny.ScaleTransform(1, -1)
+                            CanvasGraphics.DrawString(RoomLabelText, inFont, inBrush, ipx, ipy)
+                            CanvasGraphics.ScaleTransform(1, -1)
                             Exit For
                         End If
                     End If

@@ -81,7 +81,7 @@ Partial Public Class maincad
                             For m = 1 To 4
                                 k(m) = Int(Val(ma.mh.CadData(i, m)))
                             Next
-                            iny.DrawLine(myPen, k(1), k(2), k(3), k(4))
+                            CanvasGraphics.DrawLine(myPen, k(1), k(2), k(3), k(4))
                         Else
                             myPen = New System.Drawing.Pen _
                                 (System.Drawing.ColorTranslator.FromOle(RGB(153, 0, 204)))
@@ -90,7 +90,7 @@ Partial Public Class maincad
                             For m = 1 To 4
                                 k(m) = Int(Val(ma.mh.CadData(i, m)))
                             Next
-                            iny.DrawLine(myPen, k(1), k(2), k(3), k(4))
+                            CanvasGraphics.DrawLine(myPen, k(1), k(2), k(3), k(4))
                         End If
                     End If
                 End If
@@ -153,15 +153,15 @@ Partial Public Class maincad
                                 End If
                                 If n = 4 Then
                                     'ブロックの絵を書く
-                                    ipi = ma.ml.ҹ()
+                                    RoomLabelText = ma.ml.ҹ()
 
                                     If 部屋名表示ToolStripMenuItem.Checked = False Then Exit For
                                     ' The y axis is flipped only around the label so text reads
                                     ' upright while the lines keep their own y direction. The
                                     ' label y is negated to match, and the second ScaleTransform
                                     ' undoes the flip. Every path between the two calls must reach
-                                    ' the second one, or iny stays flipped for all later drawing.
-                                    iny.ScaleTransform(1, -1)
+                                    ' the second one, or CanvasGraphics stays flipped for all later drawing.
+                                    CanvasGraphics.ScaleTransform(1, -1)
 
                                     ' Int rounds toward negative infinity, not toward zero: a
                                     ' midpoint of 50.5 becomes 50, and -0.5 becomes -1.
@@ -171,7 +171,7 @@ Partial Public Class maincad
                                     ' The layout width is capped at 3000, so longer text wraps and
                                     ' the measured height grows, which shifts fs2 to keep the
                                     ' label centred.
-                                    Dim ressl As SizeF = iny.MeasureString(ipi, f, 3000, fsrt)
+                                    Dim ressl As SizeF = CanvasGraphics.MeasureString(RoomLabelText, f, 3000, fsrt)
                                     fs1 = k(1) - Math.Round(ressl.Width / 2, 0)
                                     ' This point is the text's top-left corner: half the measured
                                     ' size back from the centre, with y negated for the flipped
@@ -179,8 +179,8 @@ Partial Public Class maincad
                                     ' (30, -35). Math.Round here rounds halves to even, so 12.5
                                     ' becomes 12.
                                     fs2 = -k(2) - Math.Round((ressl.Height / 2), 0)
-                                    iny.DrawString(ipi, f, myBrush, fs1, fs2)
-                                    iny.ScaleTransform(1, -1)
+                                    CanvasGraphics.DrawString(RoomLabelText, f, myBrush, fs1, fs2)
+                                    CanvasGraphics.ScaleTransform(1, -1)
                                     Exit For
                                 End If
                             End If
@@ -220,20 +220,20 @@ Partial Public Class maincad
                                     imh(3, 1) = ma.mh.CadData(i, 2)
                                 End If
                                 'ブロックの絵を書く
-                                ipi = ma.ml.ҹ()
+                                RoomLabelText = ma.ml.ҹ()
 
                                 If 部屋名表示ToolStripMenuItem.Checked = False Then Exit For
-                                iny.ScaleTransform(1, -1)
+                                CanvasGraphics.ScaleTransform(1, -1)
 
 
                                 k(1) = Int((Val(imh(0, 0)) + Val(imh(2, 0))) / 2)
                                 k(2) = Int((Val(imh(0, 1)) + Val(imh(2, 1))) / 2)
 
-                                Dim ressl As SizeF = iny.MeasureString(ipi, f, 3000, fsrt)
+                                Dim ressl As SizeF = CanvasGraphics.MeasureString(RoomLabelText, f, 3000, fsrt)
                                 fs1 = k(1) - Math.Round(ressl.Width / 2, 0)
                                 fs2 = -k(2) - Math.Round((ressl.Height / 2), 0)
-                                iny.DrawString(ipi, f, myBrush, fs1, fs2)
-                                iny.ScaleTransform(1, -1)
+                                CanvasGraphics.DrawString(RoomLabelText, f, myBrush, fs1, fs2)
+                                CanvasGraphics.ScaleTransform(1, -1)
                                 Exit For
                             End If
                         End If
@@ -271,19 +271,19 @@ Partial Public Class maincad
                                     iot(2) = ma.mh.CadData(i, 2)
                                 End If
                                 'ブロックの絵を書く
-                                ipi = ma.ml.ҹ()
+                                RoomLabelText = ma.ml.ҹ()
 
                                 If 部屋名表示ToolStripMenuItem.Checked = False Then Exit For
-                                iny.ScaleTransform(1, -1)
+                                CanvasGraphics.ScaleTransform(1, -1)
 
                                 k(1) = Int((Val(ios(0)) + Val(ios(1)) + Val(ios(2))) / 3)
                                 k(2) = Int((Val(iot(0)) + Val(iot(1)) + Val(iot(2))) / 3)
 
-                                Dim ressl As SizeF = iny.MeasureString(ipi, f, 3000, fsrt)
+                                Dim ressl As SizeF = CanvasGraphics.MeasureString(RoomLabelText, f, 3000, fsrt)
                                 fs1 = k(1) - Math.Round(ressl.Width / 2, 0)
                                 fs2 = -k(2) - Math.Round((ressl.Height / 2), 0)
-                                iny.DrawString(ipi, f, myBrush, fs1, fs2)
-                                iny.ScaleTransform(1, -1)
+                                CanvasGraphics.DrawString(RoomLabelText, f, myBrush, fs1, fs2)
+                                CanvasGraphics.ScaleTransform(1, -1)
                                 Exit For
                             End If
                         End If
@@ -308,16 +308,16 @@ Partial Public Class maincad
                             kx = CSng(ma.mh.CadData(i, 12))
                             ky = CSng(ma.mh.CadData(i, 13))
 
-                            ipi = ma.ml.ҹ()
+                            RoomLabelText = ma.ml.ҹ()
                             '***** SS10.2  20170513  文字標示はするチェックを入れてからで！
                             If 部屋名表示ToolStripMenuItem.Checked = False Then Exit For
-                            iny.ScaleTransform(1, -1)
+                            CanvasGraphics.ScaleTransform(1, -1)
 
-                            Dim ressl As SizeF = iny.MeasureString(ipi, f, 3000, fsrt)
+                            Dim ressl As SizeF = CanvasGraphics.MeasureString(RoomLabelText, f, 3000, fsrt)
                             fs1 = kx - Math.Round(ressl.Width / 2, 0)
                             fs2 = -ky - Math.Round((ressl.Height / 2), 0)
-                            iny.DrawString(ipi, f, myBrush, fs1, fs2)
-                            iny.ScaleTransform(1, -1)
+                            CanvasGraphics.DrawString(RoomLabelText, f, myBrush, fs1, fs2)
+                            CanvasGraphics.ScaleTransform(1, -1)
                             Exit For
                         End If
                     Next '* i
@@ -346,7 +346,7 @@ Partial Public Class maincad
                         For m = 1 To 4
                             k(m) = Int(Val(ma.mh.CadData(i, m)))
                         Next
-                        iny.DrawLine(myPen, k(1), k(2), k(3), k(4))
+                        CanvasGraphics.DrawLine(myPen, k(1), k(2), k(3), k(4))
 
                     End If
                 End If
@@ -394,23 +394,23 @@ Partial Public Class maincad
                                     myBrush.Dispose()
                                     If ma.mh.CadData(i, 15) = 1 Then
                                         myBrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(4, 124, 32)))
-                                        ipi = ma.ml.mrc()
+                                        RoomLabelText = ma.ml.mrc()
                                     Else
                                         myBrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(200, 0, 0)))
-                                        ipi = ma.ml.nrj()
+                                        RoomLabelText = ma.ml.nrj()
                                     End If
 
                                     If 部屋名表示ToolStripMenuItem.Checked = False Then Exit For
-                                    iny.ScaleTransform(1, -1)
+                                    CanvasGraphics.ScaleTransform(1, -1)
 
                                     k(1) = Int((Val(ma.mh.wxx1) + Val(ma.mh.wxx2)) / 2)
                                     k(2) = Int((Val(ma.mh.wyy1) + Val(ma.mh.wyy2)) / 2)
 
-                                    Dim ressl As SizeF = iny.MeasureString(ipi, f, 3000, fsrt)
+                                    Dim ressl As SizeF = CanvasGraphics.MeasureString(RoomLabelText, f, 3000, fsrt)
                                     fs1 = k(1) - Math.Round(ressl.Width / 2, 0)
                                     fs2 = -k(2) - Math.Round((ressl.Height / 2), 0)
-                                    iny.DrawString(ipi, f, myBrush, fs1, fs2)
-                                    iny.ScaleTransform(1, -1)
+                                    CanvasGraphics.DrawString(RoomLabelText, f, myBrush, fs1, fs2)
+                                    CanvasGraphics.ScaleTransform(1, -1)
                                     Exit For
                                 End If
                             End If
@@ -442,24 +442,24 @@ Partial Public Class maincad
                                 myBrush.Dispose()
                                 If ma.mh.CadData(i, 15) = 1 Then
                                     myBrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(4, 124, 32)))
-                                    ipi = ma.ml.mrc()
+                                    RoomLabelText = ma.ml.mrc()
                                 Else
                                     myBrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(200, 0, 0)))
-                                    ipi = ma.ml.nrj()
+                                    RoomLabelText = ma.ml.nrj()
                                 End If
 
                                 If 部屋名表示ToolStripMenuItem.Checked = False Then Exit For
-                                iny.ScaleTransform(1, -1)
+                                CanvasGraphics.ScaleTransform(1, -1)
 
 
                                 k(1) = Int((Val(imh(0, 0)) + Val(imh(2, 0))) / 2)
                                 k(2) = Int((Val(imh(0, 1)) + Val(imh(2, 1))) / 2)
 
-                                Dim ressl As SizeF = iny.MeasureString(ipi, f, 3000, fsrt)
+                                Dim ressl As SizeF = CanvasGraphics.MeasureString(RoomLabelText, f, 3000, fsrt)
                                 fs1 = k(1) - Math.Round(ressl.Width / 2, 0)
                                 fs2 = -k(2) - Math.Round((ressl.Height / 2), 0)
-                                iny.DrawString(ipi, f, myBrush, fs1, fs2)
-                                iny.ScaleTransform(1, -1)
+                                CanvasGraphics.DrawString(RoomLabelText, f, myBrush, fs1, fs2)
+                                CanvasGraphics.ScaleTransform(1, -1)
                                 Exit For
                             End If
                         End If
@@ -501,7 +501,7 @@ Partial Public Class maincad
                     For m = 1 To 4
                         k(m) = Int(Val(ma.mh.CadData(i, m)))
                     Next
-                    iny.DrawLine(myPen, k(1), k(2), k(3), k(4))
+                    CanvasGraphics.DrawLine(myPen, k(1), k(2), k(3), k(4))
                 End If
             End If
         Next
@@ -553,7 +553,7 @@ Partial Public Class maincad
                             End If
                             If n = 4 Then
                                 'ブロックの絵を書く
-                                ipi = ma.mh.CadData(i, 5)
+                                RoomLabelText = ma.mh.CadData(i, 5)
                                 ' The label is the column 5 text of the row that completes the
                                 ' count. Column 14 goes into ma.mh.SituMeiHyoji before the checks,
                                 ' so it keeps that row's value even when the label is skipped. A
@@ -563,16 +563,16 @@ Partial Public Class maincad
                                 If 部屋名表示ToolStripMenuItem.Checked = False Then Exit For
                                 If ma.mh.SituMeiHyoji = 1 Then Exit For
 
-                                iny.ScaleTransform(1, -1)
+                                CanvasGraphics.ScaleTransform(1, -1)
 
                                 k(1) = Int((Val(ma.mh.wxx1) + Val(ma.mh.wxx2)) / 2)
                                 k(2) = Int((Val(ma.mh.wyy1) + Val(ma.mh.wyy2)) / 2)
 
-                                Dim ressl As SizeF = iny.MeasureString(ipi, f, 3000, fsrt)
+                                Dim ressl As SizeF = CanvasGraphics.MeasureString(RoomLabelText, f, 3000, fsrt)
                                 fs1 = k(1) - Math.Round(ressl.Width / 2, 0)
                                 fs2 = -k(2) - Math.Round((ressl.Height / 2), 0)
-                                iny.DrawString(ipi, f, myBrush, fs1, fs2)
-                                iny.ScaleTransform(1, -1)
+                                CanvasGraphics.DrawString(RoomLabelText, f, myBrush, fs1, fs2)
+                                CanvasGraphics.ScaleTransform(1, -1)
                                 Exit For
                             End If
                         End If
@@ -609,7 +609,7 @@ Partial Public Class maincad
                                 imh(3, 1) = ma.mh.CadData(i, 2)
                             End If
                             'ブロックの絵を書く
-                            ipi = ma.mh.CadData(i, 5)
+                            RoomLabelText = ma.mh.CadData(i, 5)
                             ma.mh.SituMeiHyoji = ma.mh.CadData(i, 14)
 
                             If 部屋名表示ToolStripMenuItem.Checked = False Then Exit For
@@ -617,17 +617,17 @@ Partial Public Class maincad
 
                             ' Names equal to kfb() are not drawn. The GL=0 rectangular pass above
                             ' has no such test.
-                            If ipi = ma.ml.kfb() Then Exit For
-                            iny.ScaleTransform(1, -1)
+                            If RoomLabelText = ma.ml.kfb() Then Exit For
+                            CanvasGraphics.ScaleTransform(1, -1)
 
                             k(1) = Int((Val(imh(0, 0)) + Val(imh(2, 0))) / 2)
                             k(2) = Int((Val(imh(0, 1)) + Val(imh(2, 1))) / 2)
 
-                            Dim ressl As SizeF = iny.MeasureString(ipi, f, 3000, fsrt)
+                            Dim ressl As SizeF = CanvasGraphics.MeasureString(RoomLabelText, f, 3000, fsrt)
                             fs1 = k(1) - Math.Round(ressl.Width / 2, 0)
                             fs2 = -k(2) - Math.Round((ressl.Height / 2), 0)
-                            iny.DrawString(ipi, f, myBrush, fs1, fs2)
-                            iny.ScaleTransform(1, -1)
+                            CanvasGraphics.DrawString(RoomLabelText, f, myBrush, fs1, fs2)
+                            CanvasGraphics.ScaleTransform(1, -1)
                             Exit For
                         End If
                     End If
@@ -665,23 +665,23 @@ Partial Public Class maincad
                                 iot(2) = ma.mh.CadData(i, 2)
                             End If
                             'ブロックの絵を書く
-                            ipi = ma.mh.CadData(i, 5)
+                            RoomLabelText = ma.mh.CadData(i, 5)
                             ma.mh.SituMeiHyoji = ma.mh.CadData(i, 14)
 
                             If 部屋名表示ToolStripMenuItem.Checked = False Then Exit For
                             If ma.mh.SituMeiHyoji = 1 Then Exit For
 
-                            If ipi = ma.ml.kfb() Then Exit For
-                            iny.ScaleTransform(1, -1)
+                            If RoomLabelText = ma.ml.kfb() Then Exit For
+                            CanvasGraphics.ScaleTransform(1, -1)
 
                             k(1) = Int((Val(ios(0)) + Val(ios(1)) + Val(ios(2))) / 3)
                             k(2) = Int((Val(iot(0)) + Val(iot(1)) + Val(iot(2))) / 3)
 
-                            Dim ressl As SizeF = iny.MeasureString(ipi, f, 3000, fsrt)
+                            Dim ressl As SizeF = CanvasGraphics.MeasureString(RoomLabelText, f, 3000, fsrt)
                             fs1 = k(1) - Math.Round(ressl.Width / 2, 0)
                             fs2 = -k(2) - Math.Round((ressl.Height / 2), 0)
-                            iny.DrawString(ipi, f, myBrush, fs1, fs2)
-                            iny.ScaleTransform(1, -1)
+                            CanvasGraphics.DrawString(RoomLabelText, f, myBrush, fs1, fs2)
+                            CanvasGraphics.ScaleTransform(1, -1)
                             Exit For
                         End If
                     End If
@@ -703,7 +703,7 @@ Partial Public Class maincad
 
                         ' Text, column 14 and the position are all read from the first matching
                         ' row of the block, and every path leaves the loop after it.
-                        ipi = ma.mh.CadData(i, 5)
+                        RoomLabelText = ma.mh.CadData(i, 5)
                         ma.mh.SituMeiHyoji = ma.mh.CadData(i, 14)
                         kx = CSng(ma.mh.CadData(i, 12))
                         ky = CSng(ma.mh.CadData(i, 13))
@@ -711,16 +711,16 @@ Partial Public Class maincad
                         If 部屋名表示ToolStripMenuItem.Checked = False Then Exit For
                         If ma.mh.SituMeiHyoji = 1 Then Exit For
 
-                        If ipi = ma.ml.kfb() Then Exit For
+                        If RoomLabelText = ma.ml.kfb() Then Exit For
 
-                        iny.ScaleTransform(1, -1)
+                        CanvasGraphics.ScaleTransform(1, -1)
 
                         'SS10.2
-                        Dim ressl As SizeF = iny.MeasureString(ipi, f, 3000, fsrt)
+                        Dim ressl As SizeF = CanvasGraphics.MeasureString(RoomLabelText, f, 3000, fsrt)
                         fs1 = kx - Math.Round(ressl.Width / 2, 0)
                         fs2 = -ky - Math.Round((ressl.Height / 2), 0)
-                        iny.DrawString(ipi, f, myBrush, fs1, fs2)
-                        iny.ScaleTransform(1, -1)
+                        CanvasGraphics.DrawString(RoomLabelText, f, myBrush, fs1, fs2)
+                        CanvasGraphics.ScaleTransform(1, -1)
                         Exit For
                     End If
                 Next '* i

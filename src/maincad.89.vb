@@ -2,7 +2,7 @@ Imports System.Math
 Imports KabeChk6.ma
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
-    Private Sub tny()
+    Private Sub DrawStorey2FloorOutlines()
         Using pn As New Pen(ColorTranslator.FromOle(RGB(0, 208, 0)))
         Dim p(4) As Integer
         Dim i, j As Integer
@@ -18,12 +18,12 @@ Partial Public Class maincad
                 For j = 1 To 4
                     p(j) = Int(Val(mh.CadData(i, j)))
                 Next
-                iny.DrawLine(pn, p(1), p(2), p(3), p(4))
+                CanvasGraphics.DrawLine(pn, p(1), p(2), p(3), p(4))
             End If
         Next
         End Using
     End Sub
-    Private Sub tnz()
+    Private Sub DrawDxfCurrentFloor()
         Dim pn As New Pen(ColorTranslator.FromOle(RGB(&H33, &H99, &HFF)))
         Dim sb As New SolidBrush(ColorTranslator.FromOle(RGB(&H33, &H99, &HFF)))
         Dim p(4) As Integer
@@ -60,7 +60,7 @@ Partial Public Class maincad
                             ' becomes -3.
                             p(j) = Int(Val(mh.DxfData1(i, j)))
                         Next
-                        iny.DrawLine(pn, p(1), p(2), p(3), p(4))
+                        CanvasGraphics.DrawLine(pn, p(1), p(2), p(3), p(4))
                     ElseIf mh.DxfData1(i, 0) = 2 Then
                         For j = 1 To 3
                             p(j) = Int(Val(mh.DxfData1(i, j)))
@@ -68,12 +68,12 @@ Partial Public Class maincad
 
                         ' Row holds centre x, centre y and radius. For example, centre (100,200)
                         ' with radius 50 gives the box (50,150,100,100).
-                        iny.DrawEllipse(pn, p(1) - p(3), p(2) - p(3), p(3) * 2, p(3) * 2)
+                        CanvasGraphics.DrawEllipse(pn, p(1) - p(3), p(2) - p(3), p(3) * 2, p(3) * 2)
                     ElseIf mh.DxfData1(i, 0) = 3 Then
                         ' Flip the y axis so the label text reads upright. The second
                         ' ScaleTransform at the end of this branch undoes it and must stay paired
                         ' with this one, or every later row draws mirrored.
-                        iny.ScaleTransform(1, -1)
+                        CanvasGraphics.ScaleTransform(1, -1)
                         nm = Int(mh.DxfData1(i, 3))
                         If mh.scaleFactor > 0.04 Then
                             nm = Max(1, Fix(nm * 0.04 / mh.scaleFactor))
@@ -86,7 +86,7 @@ Partial Public Class maincad
                         Next
                         ' Only the measured height is used, to drop the label below its insertion
                         ' point. 10000 is the wrap width.
-                        sizex = iny.MeasureString(ss, fn, 10000, fmt)
+                        sizex = CanvasGraphics.MeasureString(ss, fn, 10000, fmt)
                         ddd = p(1)
                         ' In the flipped space the label box ends at -p(2). For example, with
                         ' p(2)=1000 and a height of 40, eee=-1040, so the text covers original y
@@ -94,8 +94,8 @@ Partial Public Class maincad
                         eee = -p(2) - Round(sizex.Height, 0)
                         ' Only labels shorter than DxfMojiSu characters are drawn. A label of
                         ' exactly that length is skipped.
-                        If Len(ss) < mh.DxfMojiSu Then iny.DrawString(ss, fn, sb, ddd, eee)
-                        iny.ScaleTransform(1, -1)
+                        If Len(ss) < mh.DxfMojiSu Then CanvasGraphics.DrawString(ss, fn, sb, ddd, eee)
+                        CanvasGraphics.ScaleTransform(1, -1)
                     End If
                 Next
             End If
@@ -113,15 +113,15 @@ Partial Public Class maincad
                         For j = 1 To 4
                             p(j) = Int(Val(mh.DxfData2(i, j)))
                         Next
-                        iny.DrawLine(pn, p(1), p(2), p(3), p(4))
+                        CanvasGraphics.DrawLine(pn, p(1), p(2), p(3), p(4))
                     ElseIf mh.DxfData2(i, 0) = 2 Then
                         For j = 1 To 3
                             p(j) = Int(Val(mh.DxfData2(i, j)))
                         Next
 
-                        iny.DrawEllipse(pn, p(1) - p(3), p(2) - p(3), p(3) * 2, p(3) * 2)
+                        CanvasGraphics.DrawEllipse(pn, p(1) - p(3), p(2) - p(3), p(3) * 2, p(3) * 2)
                     ElseIf mh.DxfData2(i, 0) = 3 Then
-                        iny.ScaleTransform(1, -1)
+                        CanvasGraphics.ScaleTransform(1, -1)
                         nm = mh.DxfData2(i, 3)
                         If mh.scaleFactor > 0.04 Then
                             nm = Max(1, Fix(nm * 0.04 / mh.scaleFactor))
@@ -132,11 +132,11 @@ Partial Public Class maincad
                         For j = 1 To 2
                             p(j) = Int(Val(mh.DxfData2(i, j)))
                         Next
-                        sizex = iny.MeasureString(ss, fn, 10000, fmt)
+                        sizex = CanvasGraphics.MeasureString(ss, fn, 10000, fmt)
                         ddd = p(1)
                         eee = -p(2) - Round(sizex.Height, 0)
-                        If Len(ss) < mh.DxfMojiSu Then iny.DrawString(ss, fn, sb, ddd, eee)
-                        iny.ScaleTransform(1, -1)
+                        If Len(ss) < mh.DxfMojiSu Then CanvasGraphics.DrawString(ss, fn, sb, ddd, eee)
+                        CanvasGraphics.ScaleTransform(1, -1)
                     End If
                 Next
             End If
@@ -154,15 +154,15 @@ Partial Public Class maincad
                         For j = 1 To 4
                             p(j) = Int(Val(mh.DxfData3(i, j)))
                         Next
-                        iny.DrawLine(pn, p(1), p(2), p(3), p(4))
+                        CanvasGraphics.DrawLine(pn, p(1), p(2), p(3), p(4))
                     ElseIf mh.DxfData3(i, 0) = 2 Then
                         For j = 1 To 3
                             p(j) = Int(Val(mh.DxfData3(i, j)))
                         Next
 
-                        iny.DrawEllipse(pn, p(1) - p(3), p(2) - p(3), p(3) * 2, p(3) * 2)
+                        CanvasGraphics.DrawEllipse(pn, p(1) - p(3), p(2) - p(3), p(3) * 2, p(3) * 2)
                     ElseIf mh.DxfData3(i, 0) = 3 Then
-                        iny.ScaleTransform(1, -1)
+                        CanvasGraphics.ScaleTransform(1, -1)
                         nm = mh.DxfData3(i, 3)
                         If mh.scaleFactor > 0.04 Then
                             nm = Max(1, Fix(nm * 0.04 / mh.scaleFactor))
@@ -173,11 +173,11 @@ Partial Public Class maincad
                         For j = 1 To 2
                             p(j) = Int(Val(mh.DxfData3(i, j)))
                         Next
-                        sizex = iny.MeasureString(ss, fn, 10000, fmt)
+                        sizex = CanvasGraphics.MeasureString(ss, fn, 10000, fmt)
                         ddd = p(1)
                         eee = -p(2) - Round(sizex.Height, 0)
-                        If Len(ss) < mh.DxfMojiSu Then iny.DrawString(ss, fn, sb, ddd, eee)
-                        iny.ScaleTransform(1, -1)
+                        If Len(ss) < mh.DxfMojiSu Then CanvasGraphics.DrawString(ss, fn, sb, ddd, eee)
+                        CanvasGraphics.ScaleTransform(1, -1)
                     End If
                 Next
             End If

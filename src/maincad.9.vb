@@ -130,7 +130,7 @@ L20:
         ToolStrip計算結果.ToolTipText = Ml.pom
         ' Runs only when WorkStyle is 4 or 5 and the status bar still shows Ml.pho.
         If (WorkStyle = 4 Or WorkStyle = 5) And ToolStripStatusLabel1.Text = Ml.pho Then
-            tep()
+            CommitCopiedLines()
             Panel属性移動.Visible = False
         End If
 
@@ -243,9 +243,9 @@ L20:
 
         ' KekkaFormChk is 0 for every mode except 床剛性 and 耐力壁線, which set it to 1.
         KekkaFormChk = 0
-        tll()
+        CompactDrawingTables()
 
-        ioi = True
+        SkipNextToolRedraw = True
         ' All mode buttons return to Standard, and the active one is set to Popup in its case,
         ' which marks the current mode.
         RadioButton床入力.FlatStyle = FlatStyle.Standard
@@ -690,7 +690,7 @@ L20:
                     RadioButton特殊S.Visible = True
                     RadioButton特殊T.Visible = True
                 End If
-                tel()
+                LayoutSujikaiCountPanel()
 
                 Application.DoEvents()
                 ' Only KabeNyoryokuNO values 8 to 17 preselect a rate button, 8 for 壁05 up to 17
@@ -1110,9 +1110,9 @@ L2:
                 Label壁量Ｙ題.Text = Ml.pll
                 ' These three calls run before the ratio arrays are read below, and the arrays are
                 ' read straight after them.
-                tch()
-                tci()
-                tcj()
+                CalcJusikuKoyaMenseki()
+                CalcJusikuBalMenseki()
+                AddJusikuBalKaku3Menseki()
                 ' Each side's ratio is provided over required, cut (not rounded) to two decimals,
                 ' and 0 when the required amount is 0. For example, 7.3 over 5.6 gives 1.3035,
                 ' then Fix(130.35) = 130, so 1.30.
@@ -1512,11 +1512,11 @@ L2:
                         For i = 1 To SinCount
                             If Val(SinData(i, 8)) > 0 Then GoTo L9
                         Next
-                        ' On No, nothing more happens in this case. On Yes, tgg and
+                        ' On No, nothing more happens in this case. On Yes, MarkTorisinWithKabe and
                         ' TairyokukabeSantei run first, and the CadData checks below see their
                         ' result.
                         If MessageBox.Show(Ml.pqv, Ml.kfm, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.Yes Then
-                            tgg()
+                            MarkTorisinWithKabe()
                             TairyokukabeSantei()
                             ' With no type 13 line, or with both type 13 and type 14 lines, the
                             ' code goes to the information message at L7. Only a type 13 line with
@@ -1532,9 +1532,9 @@ L6:
                             ' A No here still goes through L8, so JikuHyoji is reset and the board
                             ' is redrawn either way.
                             If MessageBox.Show(Ml.pqw, Ml.kfm, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.Yes Then
-                                tgh()
+                                CreateYukaKukakuFromGrid()
                                 RadioButtonＸ方向.Checked = True
-                                tnm()
+                                CheckYukaKukakuKabeGHWidths()
                             End If
                             GoTo L8
 L7:

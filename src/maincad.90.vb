@@ -1,11 +1,11 @@
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
     ''' <summary>
-    ''' Overlays the DXF entities imported for the floor below or above onto iny, using whatever
-    ''' transform iny already holds. If no floor radio button is checked, nn stays 0 and nothing is
+    ''' Overlays the DXF entities imported for the floor below or above onto CanvasGraphics, using whatever
+    ''' transform CanvasGraphics already holds. If no floor radio button is checked, nn stays 0 and nothing is
     ''' drawn.
     ''' </summary>
-    Private Sub toa()
+    Private Sub DrawDxfChosenFloor()
         Dim x As System.Drawing.Font
         Dim i, nn, j, k As Integer
         Dim mybrush As System.Drawing.SolidBrush
@@ -66,7 +66,7 @@ Partial Public Class maincad
                             ' Int then rounds down.
                             cor(j) = Int(Val(mh.DxfData1(i, j)))
                         Next
-                        iny.DrawLine(b, cor(1), cor(2), cor(3), cor(4))
+                        CanvasGraphics.DrawLine(b, cor(1), cor(2), cor(3), cor(4))
 
                     ElseIf mh.DxfData1(i, 0) = 2 Then
                         For j = 1 To 3
@@ -74,12 +74,12 @@ Partial Public Class maincad
                         Next
                         ' The bounding box is the centre minus the radius. For example, centre
                         ' (100,200) with r=50 gives a box of (50,150,100,100).
-                        iny.DrawEllipse(b, cor(1) - cor(3), cor(2) - cor(3), cor(3) * 2, cor(3) * 2)
+                        CanvasGraphics.DrawEllipse(b, cor(1) - cor(3), cor(2) - cor(3), cor(3) * 2, cor(3) * 2)
                     ElseIf mh.DxfData1(i, 0) = 3 Then
                         ' This flips Y so the text is not drawn mirrored. The matching flip at the
                         ' end of this branch runs even when DrawString is skipped, so the
                         ' transform is always restored.
-                        iny.ScaleTransform(1.0F, -1.0F)
+                        CanvasGraphics.ScaleTransform(1.0F, -1.0F)
                         ' Column 3 is the text height, shrunk by the same scaleFactor rule as the
                         ' default size.
                         k = mh.DxfData1(i, 3)
@@ -93,7 +93,7 @@ Partial Public Class maincad
                         For j = 1 To 2
                             cor(j) = Int(Val(mh.DxfData1(i, j)))
                         Next
-                        canvasSize = iny.MeasureString(memo, x, 10000, sf)
+                        canvasSize = CanvasGraphics.MeasureString(memo, x, 10000, sf)
                         xx = cor(1)
                         ' The Y value is negated to match the flip, and the measured height is
                         ' subtracted so the text box ends at the insertion point. For example,
@@ -101,9 +101,9 @@ Partial Public Class maincad
                         yy = -cor(2) - Math.Round(canvasSize.Height, 0)
                         ' Strings of DxfMojiSu characters or more are not drawn.
                         If Len(memo) < mh.DxfMojiSu Then
-                            iny.DrawString(memo, x, mybrush, xx, yy)
+                            CanvasGraphics.DrawString(memo, x, mybrush, xx, yy)
                         End If
-                        iny.ScaleTransform(1.0F, -1.0F)
+                        CanvasGraphics.ScaleTransform(1.0F, -1.0F)
                     End If
                 Next
             End If
@@ -131,15 +131,15 @@ Partial Public Class maincad
                         For j = 1 To 4
                             cor(j) = Int(Val(mh.DxfData2(i, j)))
                         Next
-                        iny.DrawLine(b, cor(1), cor(2), cor(3), cor(4))
+                        CanvasGraphics.DrawLine(b, cor(1), cor(2), cor(3), cor(4))
 
                     ElseIf mh.DxfData2(i, 0) = 2 Then
                         For j = 1 To 3
                             cor(j) = Int(Val(mh.DxfData2(i, j)))
                         Next
-                        iny.DrawEllipse(b, cor(1) - cor(3), cor(2) - cor(3), cor(3) * 2, cor(3) * 2)
+                        CanvasGraphics.DrawEllipse(b, cor(1) - cor(3), cor(2) - cor(3), cor(3) * 2, cor(3) * 2)
                     ElseIf mh.DxfData2(i, 0) = 3 Then
-                        iny.ScaleTransform(1.0F, -1.0F)
+                        CanvasGraphics.ScaleTransform(1.0F, -1.0F)
                         k = mh.DxfData2(i, 3)
                         If mh.scaleFactor > 0.04 Then
                             k = Math.Max(1, Fix(k * 0.04 / mh.scaleFactor))
@@ -150,13 +150,13 @@ Partial Public Class maincad
                         For j = 1 To 2
                             cor(j) = Int(Val(mh.DxfData2(i, j)))
                         Next
-                        canvasSize = iny.MeasureString(memo, x, 10000, sf)
+                        canvasSize = CanvasGraphics.MeasureString(memo, x, 10000, sf)
                         xx = cor(1)
                         yy = -cor(2) - Math.Round(canvasSize.Height, 0)
                         If Len(memo) < mh.DxfMojiSu Then
-                            iny.DrawString(memo, x, mybrush, xx, yy)
+                            CanvasGraphics.DrawString(memo, x, mybrush, xx, yy)
                         End If
-                        iny.ScaleTransform(1.0F, -1.0F)
+                        CanvasGraphics.ScaleTransform(1.0F, -1.0F)
                     End If
                 Next
             End If
@@ -184,15 +184,15 @@ Partial Public Class maincad
                         For j = 1 To 4
                             cor(j) = Int(Val(mh.DxfData3(i, j)))
                         Next
-                        iny.DrawLine(b, cor(1), cor(2), cor(3), cor(4))
+                        CanvasGraphics.DrawLine(b, cor(1), cor(2), cor(3), cor(4))
 
                     ElseIf mh.DxfData3(i, 0) = 2 Then
                         For j = 1 To 3
                             cor(j) = Int(Val(mh.DxfData3(i, j)))
                         Next
-                        iny.DrawEllipse(b, cor(1) - cor(3), cor(2) - cor(3), cor(3) * 2, cor(3) * 2)
+                        CanvasGraphics.DrawEllipse(b, cor(1) - cor(3), cor(2) - cor(3), cor(3) * 2, cor(3) * 2)
                     ElseIf mh.DxfData3(i, 0) = 3 Then
-                        iny.ScaleTransform(1.0F, -1.0F)
+                        CanvasGraphics.ScaleTransform(1.0F, -1.0F)
                         k = mh.DxfData3(i, 3)
                         If mh.scaleFactor > 0.04 Then
                             k = Math.Max(1, Fix(k * 0.04 / mh.scaleFactor))
@@ -203,13 +203,13 @@ Partial Public Class maincad
                         For j = 1 To 2
                             cor(j) = Int(Val(mh.DxfData3(i, j)))
                         Next
-                        canvasSize = iny.MeasureString(memo, x, 10000, sf)
+                        canvasSize = CanvasGraphics.MeasureString(memo, x, 10000, sf)
                         xx = cor(1)
                         yy = -cor(2) - Math.Round(canvasSize.Height, 0)
                         If Len(memo) < mh.DxfMojiSu Then
-                            iny.DrawString(memo, x, mybrush, xx, yy)
+                            CanvasGraphics.DrawString(memo, x, mybrush, xx, yy)
                         End If
-                        iny.ScaleTransform(1.0F, -1.0F)
+                        CanvasGraphics.ScaleTransform(1.0F, -1.0F)
                     End If
                 Next
             End If
@@ -219,7 +219,7 @@ Partial Public Class maincad
     End Sub
     ''' <summary>
     ''' Marks wall lines of the current floor (column 8 = Kaisu, column 0 = 10) as 30-unit-wide
-    ''' dashed lines. The width is in drawing units, so it scales with iny's transform.
+    ''' dashed lines. The width is in drawing units, so it scales with CanvasGraphics's transform.
     ''' </summary>
     Private Sub tob()
         Dim cor(4) As Integer
@@ -250,7 +250,7 @@ Partial Public Class maincad
                             For j = 1 To 4
                                 cor(j) = Int(Val(mh.CadData(i, j)))
                             Next
-                            iny.DrawLine(hpen, cor(1), cor(2), cor(3), cor(4))
+                            CanvasGraphics.DrawLine(hpen, cor(1), cor(2), cor(3), cor(4))
                         ElseIf mh.CadData(i, 15) <> 1 Then
                             hpen.Dispose()
                             hpen = New Drawing.Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))  'RED
@@ -259,7 +259,7 @@ Partial Public Class maincad
                             For j = 1 To 4
                                 cor(j) = Int(Val(mh.CadData(i, j)))
                             Next
-                            iny.DrawLine(hpen, cor(1), cor(2), cor(3), cor(4))
+                            CanvasGraphics.DrawLine(hpen, cor(1), cor(2), cor(3), cor(4))
                         End If
                     End If
                 End If

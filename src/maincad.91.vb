@@ -1,7 +1,7 @@
 Partial Public Class maincad
     Inherits Form
 
-    Private Sub toc()
+    Private Sub DrawRoomNamesCurrentStorey()
         Dim cnt As Integer
         Dim roomName As String = ""
 
@@ -101,20 +101,20 @@ Partial Public Class maincad
                                             ' the Y-up drawing space. The second flip below
                                             ' restores the transform, because two flips cancel
                                             ' out.
-                                            iny.ScaleTransform(1, -1)
+                                            CanvasGraphics.ScaleTransform(1, -1)
                                             ' This is the centre of the bounding box. With x from
                                             ' 100 to 500, the centre is 300.
                                             plp(1) = Int((Val(ma.mh.wxx1) + Val(ma.mh.wxx2)) / 2)
                                             plp(2) = Int((Val(ma.mh.wyy1) + Val(ma.mh.wyy2)) / 2)
-                                            Dim sf As SizeF = iny.MeasureString(roomName, fnt, 3000, fmt)
+                                            Dim sf As SizeF = CanvasGraphics.MeasureString(roomName, fnt, 3000, fmt)
                                             ' Subtracting half the measured size centres the text.
                                             ' An 80-wide label starts 40 left of the centre.
                                             plx = plp(1) - Math.Round(sf.Width / 2, 0)
                                             ' Y is negated because drawing happens in the flipped
                                             ' space.
                                             ply = -plp(2) - Math.Round(sf.Height / 2, 0)
-                                            iny.DrawString(roomName, fnt, csb, plx, ply)
-                                            iny.ScaleTransform(1, -1)
+                                            CanvasGraphics.DrawString(roomName, fnt, csb, plx, ply)
+                                            CanvasGraphics.ScaleTransform(1, -1)
                                         End If
                                     End If
                                 End If
@@ -153,16 +153,16 @@ Partial Public Class maincad
                                 If ma.mh.CadData(j, 0) = 2 Or ma.mh.CadData(j, 0) = 5 Then
                                     If ma.mh.CadData(j, 14) <> 1 Then
                                         roomName = ma.mh.CadData(j, 5)
-                                        iny.ScaleTransform(1, -1)
+                                        CanvasGraphics.ScaleTransform(1, -1)
                                         ' This is the centroid of the three start points. For
                                         ' (0,0), (300,0) and (0,300) it is (100,100).
                                         plp(1) = Int((Val(ios(0)) + Val(ios(1)) + Val(ios(2))) / 3)
                                         plp(2) = Int((Val(iot(0)) + Val(iot(1)) + Val(iot(2))) / 3)
-                                        Dim sf As SizeF = iny.MeasureString(roomName, fnt, 3000, fmt)
+                                        Dim sf As SizeF = CanvasGraphics.MeasureString(roomName, fnt, 3000, fmt)
                                         plx = plp(1) - Math.Round(sf.Width / 2, 0)
                                         ply = -plp(2) - Math.Round(sf.Height / 2, 0)
-                                        iny.DrawString(roomName, fnt, csb, plx, ply)
-                                        iny.ScaleTransform(1, -1)
+                                        CanvasGraphics.DrawString(roomName, fnt, csb, plx, ply)
+                                        CanvasGraphics.ScaleTransform(1, -1)
                                     End If
                                 End If
                             Else
@@ -184,7 +184,7 @@ Partial Public Class maincad
                             If Val(ma.mh.CadData(j, 5)) = 0 Then
                                 sss = ma.mh.CadData(j, 5)
                             End If
-                            ipi = ma.mh.CadData(j, 5)
+                            RoomLabelText = ma.mh.CadData(j, 5)
                             ' The hide flag is left in shared SitumeiHyoji after this routine
                             ' returns.
                             ma.mh.SitumeiHyoji = ma.mh.CadData(j, 14)
@@ -197,13 +197,13 @@ Partial Public Class maincad
 
                                 If ma.mh.SitumeiHyoji <> 1 Then
                                     ' No label is drawn when the name equals ma.ml.kfb.
-                                    If ipi <> ma.ml.kfb Then
-                                        iny.ScaleTransform(1, -1)
-                                        Dim sf As SizeF = iny.MeasureString(ipi, fnt, 3000, fmt)
+                                    If RoomLabelText <> ma.ml.kfb Then
+                                        CanvasGraphics.ScaleTransform(1, -1)
+                                        Dim sf As SizeF = CanvasGraphics.MeasureString(RoomLabelText, fnt, 3000, fmt)
                                         plx = x1 - Math.Round(sf.Width / 2, 0)
                                         ply = -y1 - Math.Round(sf.Height / 2, 0)
-                                        iny.DrawString(ipi, fnt, csb, plx, ply)
-                                        iny.ScaleTransform(1, -1)
+                                        CanvasGraphics.DrawString(RoomLabelText, fnt, csb, plx, ply)
+                                        CanvasGraphics.ScaleTransform(1, -1)
 
                                     End If
                                 End If

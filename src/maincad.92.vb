@@ -2,7 +2,7 @@ Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub tod()  '部屋名の描画
+    Private Sub DrawRoomNamesChosenStorey()  '部屋名の描画
         Dim kosu(4) As Integer
         Dim fnt As Font
         Dim i, j, bF As Integer
@@ -95,18 +95,18 @@ Partial Public Class maincad
                                 '部屋名 20120214
                                 If (ma.mh.CadData(i, 0) = 2 Or ma.mh.CadData(i, 0) = 5) AndAlso ma.mh.CadData(i, 14) <> 1 Then
                                     czz = ma.mh.CadData(i, 5)
-                                    iny.ScaleTransform(1, -1)
+                                    CanvasGraphics.ScaleTransform(1, -1)
                                     kosu(1) = Int((Val(ma.mh.wxx1) + Val(ma.mh.wxx2)) / 2)
                                     kosu(2) = Int((Val(ma.mh.wyy1) + Val(ma.mh.wyy2)) / 2)
 
                                     ' MeasureString wraps the text at a layout width of 3000.
-                                    sSize = iny.MeasureString(czz, fnt, 3000, sHndl)
+                                    sSize = CanvasGraphics.MeasureString(czz, fnt, 3000, sHndl)
                                     ' Half the measured size is taken off so the text is centred,
                                     ' e.g. a width of 80 starts 40 left of the centre.
                                     kx = kosu(1) - Math.Round(sSize.Width / 2, 0)
                                     ky = -kosu(2) - Math.Round(sSize.Height / 2, 0)
-                                    iny.DrawString(czz, fnt, brs, kx, ky)
-                                    iny.ScaleTransform(1, -1)
+                                    CanvasGraphics.DrawString(czz, fnt, brs, kx, ky)
+                                    CanvasGraphics.ScaleTransform(1, -1)
 
                                 End If
                             End If
@@ -137,17 +137,17 @@ Partial Public Class maincad
                             '部屋名 20120214
                             If (ma.mh.CadData(i, 0) = 2 Or ma.mh.CadData(i, 0) = 5) AndAlso ma.mh.CadData(i, 14) <> 1 Then
                                 czz = ma.mh.CadData(i, 5)
-                                iny.ScaleTransform(1, -1)
+                                CanvasGraphics.ScaleTransform(1, -1)
                                 ' The name sits at the average of the three vertices, e.g. (0,0),
                                 ' (300,0) and (0,300) give (100,100).
                                 kosu(1) = Int((Val(ios(0)) + Val(ios(1)) + Val(ios(2))) / 3)
                                 kosu(2) = Int((Val(iot(0)) + Val(iot(1)) + Val(iot(2))) / 3)
 
-                                sSize = iny.MeasureString(czz, fnt, 3000, sHndl)
+                                sSize = CanvasGraphics.MeasureString(czz, fnt, 3000, sHndl)
                                 kx = kosu(1) - Math.Round(sSize.Width / 2, 0)
                                 ky = -kosu(2) - Math.Round(sSize.Height / 2, 0)
-                                iny.DrawString(czz, fnt, brs, kx, ky)
-                                iny.ScaleTransform(1, -1)
+                                CanvasGraphics.DrawString(czz, fnt, brs, kx, ky)
+                                CanvasGraphics.ScaleTransform(1, -1)
 
                             End If
                         End If
@@ -164,7 +164,7 @@ Partial Public Class maincad
                         If Val(ma.mh.CadData(i, 5)) = 0 Then
                             waku = ma.mh.CadData(i, 5)
                         End If
-                        ipi = (ma.mh.CadData(i, 5))
+                        RoomLabelText = (ma.mh.CadData(i, 5))
                         ma.mh.SitumeiHyoji = ma.mh.CadData(i, 14)
 
                         ' These outlines take the label position from columns 12 and 13 instead of
@@ -175,14 +175,14 @@ Partial Public Class maincad
                             ' Exit For leaves only the inner loop, so the next outline is still
                             ' checked.
                             If ma.mh.SitumeiHyoji = 1 Then Exit For
-                            If ipi = ma.ml.kfb() Then Exit For
-                            iny.ScaleTransform(1, -1)
+                            If RoomLabelText = ma.ml.kfb() Then Exit For
+                            CanvasGraphics.ScaleTransform(1, -1)
 
-                            sSize = iny.MeasureString(ipi, fnt, 3000, sHndl)
+                            sSize = CanvasGraphics.MeasureString(RoomLabelText, fnt, 3000, sHndl)
                             kx = px - Math.Round(sSize.Width / 2, 0)
                             ky = -py - Math.Round(sSize.Height / 2, 0)
-                            iny.DrawString(ipi, fnt, brs, kx, ky)
-                            iny.ScaleTransform(1, -1)
+                            CanvasGraphics.DrawString(RoomLabelText, fnt, brs, kx, ky)
+                            CanvasGraphics.ScaleTransform(1, -1)
                         End If
                         ' Only the first matching line of each outline is used.
                         Exit For
@@ -197,7 +197,7 @@ Partial Public Class maincad
 
     End Sub
 
-    Private Sub toe()  '補助線の描画
+    Private Sub DrawFloorOutlinesAllStoreys()  '補助線の描画
         Dim kosu() As Integer
         Dim i, j As Integer
         Dim map As System.Drawing.Pen = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(100, 100, 100)))
@@ -215,7 +215,7 @@ Partial Public Class maincad
                     ' Int rounds down, e.g. -2.5 becomes -3, and kosu(0) is not used.
                     kosu(j) = Int((Val(ma.mh.CadData(i, j))))
                 Next j
-                iny.DrawLine(map, kosu(1), kosu(2), kosu(3), kosu(4))
+                CanvasGraphics.DrawLine(map, kosu(1), kosu(2), kosu(3), kosu(4))
             End If
         Next i
         map.Dispose()

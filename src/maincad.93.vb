@@ -16,7 +16,7 @@ Partial Public Class maincad
     Dim ky() As Single
     Dim situmei As String
 
-    Private Sub Tol_Click()
+    Private Sub DrawOutlinesAndRoomNamesG5()
         '文字を描画する
         Dim x(4) As Integer
         Dim xx(3) As Integer

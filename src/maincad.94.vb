@@ -7,7 +7,7 @@ Imports Microsoft.VisualBasic.PowerPacks
 Imports System.Drawing.Drawing2D
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
-    Private Sub tom()
+    Private Sub DrawKabeAndSujikai()
         Dim pn As New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
         Dim br As New SolidBrush(ColorTranslator.FromOle(RGB(245, 255, 255)))
         Dim prevPn As Pen
@@ -45,17 +45,17 @@ Partial Public Class maincad
 
                         ' a(1) is used for both ends so the stroke is exactly vertical. The
                         ' horizontal case below does the same with a(2).
-                        iny.DrawLine(pn, a(1), a(2), a(1), a(4))
+                        CanvasGraphics.DrawLine(pn, a(1), a(2), a(1), a(4))
                     ElseIf mh.CadData(i, 2) = mh.CadData(i, 4) Then
                         For j = 1 To 4
                             a(j) = Int(Val(mh.CadData(i, j)))
                         Next
-                        iny.DrawLine(pn, a(1), a(2), a(3), a(2))
+                        CanvasGraphics.DrawLine(pn, a(1), a(2), a(3), a(2))
                     Else
                         For j = 1 To 4
                             a(j) = Int(Val(mh.CadData(i, j)))
                         Next
-                        iny.DrawLine(pn, a(1), a(2), a(3), a(4))
+                        CanvasGraphics.DrawLine(pn, a(1), a(2), a(3), a(4))
                     End If
                 End If
             Next i
@@ -118,13 +118,13 @@ Partial Public Class maincad
                                 rec.Y = Int(Math.Min(Val(mh.CadData(i, 2)), Val(mh.CadData(i, 4))))
                                 rec.Width = 150
                                 rec.Height = Int(Math.Abs(Val(mh.CadData(i, 2)) - Val(mh.CadData(i, 4))))
-                                iny.DrawRectangle(pn, rec)
+                                CanvasGraphics.DrawRectangle(pn, rec)
                             ElseIf mh.CadData(i, 2) = mh.CadData(i, 4) Then
                                 rec.X = Int(Math.Min(Val(mh.CadData(i, 1)), Val(mh.CadData(i, 3))))
                                 rec.Y = Int(Val(mh.CadData(i, 2))) - 75
                                 rec.Width = Int(Math.Abs(Val(mh.CadData(i, 1)) - Val(mh.CadData(i, 3))))
                                 rec.Height = 150
-                                iny.DrawRectangle(pn, rec)
+                                CanvasGraphics.DrawRectangle(pn, rec)
                             Else
                                 asx = Val(mh.CadData(i, 1)) - Val(mh.CadData(i, 3))
                                 asy = Val(mh.CadData(i, 2)) - Val(mh.CadData(i, 4))
@@ -139,10 +139,10 @@ Partial Public Class maincad
                                 Next
                                 a(5) = Int(asx * ans)
                                 a(6) = Int(asy * ans)
-                                iny.DrawLine(pn, a(1) + a(6), a(2) - a(5), a(3) + a(6), a(4) - a(5))
-                                iny.DrawLine(pn, a(1) - a(6), a(2) + a(5), a(3) - a(6), a(4) + a(5))
-                                iny.DrawLine(pn, a(1) + a(6), a(2) - a(5), a(1) - a(6), a(2) + a(5))
-                                iny.DrawLine(pn, a(3) + a(6), a(4) - a(5), a(3) - a(6), a(4) + a(5))
+                                CanvasGraphics.DrawLine(pn, a(1) + a(6), a(2) - a(5), a(3) + a(6), a(4) - a(5))
+                                CanvasGraphics.DrawLine(pn, a(1) - a(6), a(2) + a(5), a(3) - a(6), a(4) + a(5))
+                                CanvasGraphics.DrawLine(pn, a(1) + a(6), a(2) - a(5), a(1) - a(6), a(2) + a(5))
+                                CanvasGraphics.DrawLine(pn, a(3) + a(6), a(4) - a(5), a(3) - a(6), a(4) + a(5))
                             End If
                         ElseIf mh.KabeSiyoHyoji = 1 Then
                             ' Mode 1 colours by slope and ignores the type colour set above.
@@ -170,13 +170,13 @@ Partial Public Class maincad
                                 rec.Y = Int(Math.Min(Val(mh.CadData(i, 2)), Val(mh.CadData(i, 4))))
                                 rec.Width = 150
                                 rec.Height = Int(Math.Abs(Val(mh.CadData(i, 2)) - Val(mh.CadData(i, 4))))
-                                iny.DrawRectangle(pn, rec)
+                                CanvasGraphics.DrawRectangle(pn, rec)
                             ElseIf mh.CadData(i, 2) = mh.CadData(i, 4) Then
                                 rec.X = Int(Math.Min(Val(mh.CadData(i, 1)), Val(mh.CadData(i, 3))))
                                 rec.Y = Int(Val(mh.CadData(i, 2))) - 75
                                 rec.Width = Int(Math.Abs(Val(mh.CadData(i, 1)) - Val(mh.CadData(i, 3))))
                                 rec.Height = 150
-                                iny.DrawRectangle(pn, rec)
+                                CanvasGraphics.DrawRectangle(pn, rec)
                             Else
                                 asx = Val(mh.CadData(i, 1)) - Val(mh.CadData(i, 3))
                                 asy = Val(mh.CadData(i, 2)) - Val(mh.CadData(i, 4))
@@ -188,10 +188,10 @@ Partial Public Class maincad
                                 Next
                                 a(5) = Int(asx * ans)
                                 a(6) = Int(asy * ans)
-                                iny.DrawLine(pn, a(1) + a(6), a(2) - a(5), a(3) + a(6), a(4) - a(5))
-                                iny.DrawLine(pn, a(1) - a(6), a(2) + a(5), a(3) - a(6), a(4) + a(5))
-                                iny.DrawLine(pn, a(1) + a(6), a(2) - a(5), a(1) - a(6), a(2) + a(5))
-                                iny.DrawLine(pn, a(3) + a(6), a(4) - a(5), a(3) - a(6), a(4) + a(5))
+                                CanvasGraphics.DrawLine(pn, a(1) + a(6), a(2) - a(5), a(3) + a(6), a(4) - a(5))
+                                CanvasGraphics.DrawLine(pn, a(1) - a(6), a(2) + a(5), a(3) - a(6), a(4) + a(5))
+                                CanvasGraphics.DrawLine(pn, a(1) + a(6), a(2) - a(5), a(1) - a(6), a(2) + a(5))
+                                CanvasGraphics.DrawLine(pn, a(3) + a(6), a(4) - a(5), a(3) - a(6), a(4) + a(5))
                             End If
                         End If
 
@@ -202,7 +202,7 @@ Partial Public Class maincad
                             For j = 1 To 4
                                 a(j) = Int(Val(mh.CadData(i, j)))
                             Next
-                            iny.DrawLine(pn, a(1), a(2), a(3), a(4))
+                            CanvasGraphics.DrawLine(pn, a(1), a(2), a(3), a(4))
 
                         ElseIf mh.KabeSiyoHyoji = 1 Then
                             pn.Dispose()
@@ -223,21 +223,21 @@ Partial Public Class maincad
                             For j = 1 To 4
                                 a(j) = Int(Val(mh.CadData(i, j)))
                             Next
-                            iny.DrawLine(pn, a(1), a(2), a(3), a(4))
+                            CanvasGraphics.DrawLine(pn, a(1), a(2), a(3), a(4))
 
                             ' In 軸組工法 mode, black 160 squares mark both ends of the line.
                             If Radio軸組工法.Checked = True Then
-                                iny.FillRectangle(Brushes.Black, a(1) - 80, a(2) - 80, 160, 160)
-                                iny.FillRectangle(Brushes.Black, a(3) - 80, a(4) - 80, 160, 160)
+                                CanvasGraphics.FillRectangle(Brushes.Black, a(1) - 80, a(2) - 80, 160, 160)
+                                CanvasGraphics.FillRectangle(Brushes.Black, a(3) - 80, a(4) - 80, 160, 160)
                             End If
-                            ' Skips counting, tdc and tlj for this row, so with mh.KabeSiyoHyoji =
+                            ' Skips counting, DrawSujikaiMark and DrawKabeRecordWithGridPoints for this row, so with mh.KabeSiyoHyoji =
                             ' 1 the counts stay 0. A value other than 0 or 1 draws nothing here
                             ' but still falls through to counting.
                             Continue For
                         End If
 
                         ' Filled for every row that reaches here, before the length checks decide
-                        ' whether tdc runs.
+                        ' whether DrawSujikaiMark runs.
                         mh.SujikaiZusi(0) = mh.CadData(i, 10)
                         mh.SujikaiZusi(1) = mh.CadData(i, 1)
                         mh.SujikaiZusi(2) = mh.CadData(i, 2)
@@ -252,7 +252,7 @@ Partial Public Class maincad
                         ' slots 1 and 3. Code 30 is split by column 11 instead. Column 12 picks
                         ' the slot: 1 gives slots 0/1 and 2 gives slots 2/3. Any other value is
                         ' not counted. Counting runs before the length checks, so a brace too
-                        ' short for tdc is still counted.
+                        ' short for DrawSujikaiMark is still counted.
                         If mh.CadData(i, 10) = 1 Or _
                          mh.CadData(i, 10) = 5 Or _
                          mh.CadData(i, 10) = 9 Or _
@@ -297,7 +297,7 @@ Partial Public Class maincad
 
 
                         ' Truncated length of the brace, e.g. (0,0)-(540,720) gives 900. The
-                        ' checks below decide whether tdc runs. At 899 or more it runs when the
+                        ' checks below decide whether DrawSujikaiMark runs. At 899 or more it runs when the
                         ' menu item is checked. With mh.Miman900Chk set, 599 to 898 always skips
                         ' it. Any other length under 899 also needs mh.DFRenkabe.
                         mh.SumSyahen = Fix(Math.Sqrt((mh.CadData(i, 3) - mh.CadData(i, 1)) ^ 2 + (mh.CadData(i, 4) - mh.CadData(i, 2)) ^ 2))
@@ -318,21 +318,21 @@ Partial Public Class maincad
                         End If
                         If 筋かい方向表示ToolStripMenuItem.Checked = True Then
 
-                            tdc()
+                            DrawSujikaiMark()
                         End If
                     End If
 
 zusi:
 
                     ' Rows with column 7 equal to 5 are left out here. The next loop draws them
-                    ' with tjb after every other row, so they end up on top.
+                    ' with DrawKabeRecordLabel after every other row, so they end up on top.
                     If mh.CadData(i, 7) = 5 Then
 
                     Else
-                        ' tlj and tjb get the row through ipj, so ipj must be set right before
+                        ' DrawKabeRecordWithGridPoints and DrawKabeRecordLabel get the row through ipj, so ipj must be set right before
                         ' each call.
                         ipj = i
-                        tlj()
+                        DrawKabeRecordWithGridPoints()
                     End If
 
                 End If
@@ -344,7 +344,7 @@ zusi:
                         ipj = i
 
 
-                        tjb()
+                        DrawKabeRecordLabel()
 
                     End If
                 End If
@@ -367,7 +367,7 @@ zusi:
                         For j = 1 To 2
                             a(j) = Int(Val(mh.CadData(i, j)))
                         Next
-                        iny.FillRectangle(br, a(1) - 80, a(2) - 80, 160, 160)
+                        CanvasGraphics.FillRectangle(br, a(1) - 80, a(2) - 80, 160, 160)
 
 
                     End If
@@ -381,7 +381,7 @@ zusi:
                         For j = 1 To 2
                             a(j) = Int(Val(mh.CadData(i, j)))
                         Next
-                        iny.DrawRectangle(pn, a(1) - 280, a(2) - 280, 560, 560)
+                        CanvasGraphics.DrawRectangle(pn, a(1) - 280, a(2) - 280, 560, 560)
                     End If
                 Next
 
@@ -397,7 +397,7 @@ zusi:
                         For j = 1 To 2
                             a(j) = Int(Val(mh.CadData(i, j)))
                         Next
-                        iny.FillEllipse(br, a(1) - 100, a(2) - 100, 200, 200)
+                        CanvasGraphics.FillEllipse(br, a(1) - 100, a(2) - 100, 200, 200)
 
 
                     End If
@@ -411,7 +411,7 @@ zusi:
                         For j = 1 To 2
                             a(j) = Int(Val(mh.CadData(i, j)))
                         Next
-                        iny.DrawEllipse(pn, a(1) - 250, a(2) - 250, 500, 500)
+                        CanvasGraphics.DrawEllipse(pn, a(1) - 250, a(2) - 250, 500, 500)
                     End If
                 Next
             End If

@@ -6,7 +6,7 @@ Partial Public Class maincad
     ''' mh.Kaisu). Column 10 gives the direction: 0 to 3 are filled green and 4 to 7 yellow, with
     ''' 0/4, 1/5, 2/6 and 3/7 sharing the same shape.
     ''' </summary>
-    Private Sub ton()
+    Private Sub DrawDamperMarkers()
 
         Dim i As Integer
         Dim ax(3) As Integer
@@ -65,8 +65,8 @@ Partial Public Class maincad
                     myPts(0) = New Point(ax(0), ay(0))
                     myPts(1) = New Point(ax(1), ay(1))
                     myPts(2) = New Point(ax(2), ay(2))
-                    iny.FillPolygon(br, myPts, Drawing2D.FillMode.Winding)
-                    iny.DrawPolygon(Pens.Black, myPts)
+                    CanvasGraphics.FillPolygon(br, myPts, Drawing2D.FillMode.Winding)
+                    CanvasGraphics.DrawPolygon(Pens.Black, myPts)
 
                 ElseIf mh.CadData(i, 10) = 1 Or mh.CadData(i, 10) = 5 Then
 
@@ -92,8 +92,8 @@ Partial Public Class maincad
                     myPts(0) = New Point(ax(0), ay(0))
                     myPts(1) = New Point(ax(1), ay(1))
                     myPts(2) = New Point(ax(2), ay(2))
-                    iny.FillPolygon(br, myPts, Drawing2D.FillMode.Winding)
-                    iny.DrawPolygon(Pens.Black, myPts)
+                    CanvasGraphics.FillPolygon(br, myPts, Drawing2D.FillMode.Winding)
+                    CanvasGraphics.DrawPolygon(Pens.Black, myPts)
 
                 ElseIf mh.CadData(i, 10) = 2 Or mh.CadData(i, 10) = 6 Then
 
@@ -117,8 +117,8 @@ Partial Public Class maincad
                     myPts(0) = New Point(ax(0), ay(0))
                     myPts(1) = New Point(ax(1), ay(1))
                     myPts(2) = New Point(ax(2), ay(2))
-                    iny.FillPolygon(br, myPts, Drawing2D.FillMode.Winding)
-                    iny.DrawPolygon(Pens.Black, myPts)
+                    CanvasGraphics.FillPolygon(br, myPts, Drawing2D.FillMode.Winding)
+                    CanvasGraphics.DrawPolygon(Pens.Black, myPts)
 
                 ElseIf mh.CadData(i, 10) = 3 Or mh.CadData(i, 10) = 7 Then
 
@@ -142,8 +142,8 @@ Partial Public Class maincad
                     myPts(0) = New Point(ax(0), ay(0))
                     myPts(1) = New Point(ax(1), ay(1))
                     myPts(2) = New Point(ax(2), ay(2))
-                    iny.FillPolygon(br, myPts, Drawing2D.FillMode.Winding)
-                    iny.DrawPolygon(Pens.Black, myPts)
+                    CanvasGraphics.FillPolygon(br, myPts, Drawing2D.FillMode.Winding)
+                    CanvasGraphics.DrawPolygon(Pens.Black, myPts)
 
                 End If
             End If
@@ -156,7 +156,7 @@ Partial Public Class maincad
 
     ''' <summary>その他の線を描写する</summary>
 
-    Private Sub toq()
+    Private Sub DrawKoyaOtherLines()
         Dim lx
         Dim ly
         Dim ln
@@ -188,14 +188,14 @@ Partial Public Class maincad
                         Myrec.Y = Int(Math.Min(Val(mh.CadData(k, 2)), Val(mh.CadData(k, 4))))
                         Myrec.Width = 150
                         Myrec.Height = Int(Math.Abs(Val(mh.CadData(k, 2)) - Val(mh.CadData(k, 4))))
-                        iny.DrawRectangle(pen, Myrec)
+                        CanvasGraphics.DrawRectangle(pen, Myrec)
                     Else
                         If mh.CadData(k, 2) = mh.CadData(k, 4) Then
                             Myrec.X = Int(Math.Min(Val(mh.CadData(k, 1)), Val(mh.CadData(k, 3))))
                             Myrec.Y = Int(Val(mh.CadData(k, 2))) - 75
                             Myrec.Width = Int(Math.Abs(Val(mh.CadData(k, 1)) - Val(mh.CadData(k, 3))))
                             Myrec.Height = 150
-                            iny.DrawRectangle(pen, Myrec)
+                            CanvasGraphics.DrawRectangle(pen, Myrec)
                         Else
                             lx = (Val(mh.CadData(k, 1)) - Val(mh.CadData(k, 3)))
                             ly = (Val(mh.CadData(k, 2)) - Val(mh.CadData(k, 4)))
@@ -213,10 +213,10 @@ Partial Public Class maincad
                             ax(5) = Int(lx * ln)
                             ax(6) = Int(ly * ln)
                             ' These are the two long sides followed by the two end caps.
-                            iny.DrawLine(pen, ax(1) + ax(6), ax(2) - ax(5), ax(3) + ax(6), ax(4) - ax(5))
-                            iny.DrawLine(pen, ax(1) - ax(6), ax(2) + ax(5), ax(3) - ax(6), ax(4) + ax(5))
-                            iny.DrawLine(pen, ax(1) + ax(6), ax(2) - ax(5), ax(1) - ax(6), ax(2) + ax(5))
-                            iny.DrawLine(pen, ax(3) + ax(6), ax(4) - ax(5), ax(3) - ax(6), ax(4) + ax(5))
+                            CanvasGraphics.DrawLine(pen, ax(1) + ax(6), ax(2) - ax(5), ax(3) + ax(6), ax(4) - ax(5))
+                            CanvasGraphics.DrawLine(pen, ax(1) - ax(6), ax(2) + ax(5), ax(3) - ax(6), ax(4) + ax(5))
+                            CanvasGraphics.DrawLine(pen, ax(1) + ax(6), ax(2) - ax(5), ax(1) - ax(6), ax(2) + ax(5))
+                            CanvasGraphics.DrawLine(pen, ax(3) + ax(6), ax(4) - ax(5), ax(3) - ax(6), ax(4) + ax(5))
                         End If
                     End If
                 End If
@@ -228,34 +228,34 @@ Partial Public Class maincad
                     For i = 1 To 4
                         ax(i) = Int(Val(mh.CadData(k, i)))
                     Next
-                    iny.DrawLine(pen, ax(1), ax(2), ax(3), ax(4))
+                    CanvasGraphics.DrawLine(pen, ax(1), ax(2), ax(3), ax(4))
                     ' A 160-square post is drawn at each end, centred on the endpoint.
-                    iny.FillRectangle(br, ax(1) - 80, ax(2) - 80, 160, 160)
-                    iny.FillRectangle(br, ax(3) - 80, ax(4) - 80, 160, 160)
+                    CanvasGraphics.FillRectangle(br, ax(1) - 80, ax(2) - 80, 160, 160)
+                    CanvasGraphics.FillRectangle(br, ax(3) - 80, ax(4) - 80, 160, 160)
                 ElseIf mh.CadData(k, 0) = 6 Then
                     For i = 1 To 2
                         ax(i) = Int(Val(mh.CadData(k, i)))
                     Next
-                    iny.FillRectangle(br, ax(1) - 80, ax(2) - 80, 160, 160)
+                    CanvasGraphics.FillRectangle(br, ax(1) - 80, ax(2) - 80, 160, 160)
                 ElseIf mh.CadData(k, 0) = 41 Then
                     For i = 1 To 4
                         ax(i) = Int(Val(mh.CadData(k, i)))
                     Next
-                    iny.FillRectangle(br, ax(1) - 80, ax(2) - 80, 160, 160)
-                    iny.FillRectangle(br, ax(3) - 80, ax(4) - 80, 160, 160)
+                    CanvasGraphics.FillRectangle(br, ax(1) - 80, ax(2) - 80, 160, 160)
+                    CanvasGraphics.FillRectangle(br, ax(3) - 80, ax(4) - 80, 160, 160)
                 ElseIf mh.CadData(k, 0) = 8 Then
                     pen.Width = 1
                     For i = 1 To 2
                         ax(i) = Int(Val(mh.CadData(k, i)))
                     Next
                     ' The circle is 500 across, centred on the point.
-                    iny.DrawEllipse(pen, ax(1) - 250, ax(2) - 250, 500, 500)
+                    CanvasGraphics.DrawEllipse(pen, ax(1) - 250, ax(2) - 250, 500, 500)
                 ElseIf mh.CadData(k, 0) = 9 Then
                     pen.Width = 1
                     For i = 1 To 2
                         ax(i) = Int(Val(mh.CadData(k, i)))
                     Next
-                    iny.DrawRectangle(pen, ax(1) - 280, ax(2) - 280, 560, 560)
+                    CanvasGraphics.DrawRectangle(pen, ax(1) - 280, ax(2) - 280, 560, 560)
                 End If
             End If
         Next

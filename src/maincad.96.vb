@@ -2,10 +2,10 @@ Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Draws column marks for the current floor (ma.mh.Kaisu) onto iny, which must be set before
+    ''' Draws column marks for the current floor (ma.mh.Kaisu) onto CanvasGraphics, which must be set before
     ''' the call. Nothing is drawn for timber-frame plans, or when Kaidate is neither 0 nor 1.
     ''' </summary>
-    Private Sub tot()
+    Private Sub DrawHasiraTukaMarks()
 
 
         '柱に束を描く
@@ -43,11 +43,11 @@ Partial Public Class maincad
                         ' Each cross is two diagonals 300 units across, drawn with a 40-wide pen.
                         ' For a point (1000, 2000) they run from (850, 1850) to (1150, 2150) and
                         ' from (850, 2150) to (1150, 1850).
-                        iny.DrawLine(p6, kc(1) - 150, kc(2) - 150, kc(1) + 150, kc(2) + 150)
-                        iny.DrawLine(p6, kc(1) - 150, kc(2) + 150, kc(1) + 150, kc(2) - 150)
+                        CanvasGraphics.DrawLine(p6, kc(1) - 150, kc(2) - 150, kc(1) + 150, kc(2) + 150)
+                        CanvasGraphics.DrawLine(p6, kc(1) - 150, kc(2) + 150, kc(1) + 150, kc(2) - 150)
                         ' Types 4 and 41 carry two points, and each point gets its own cross.
-                        iny.DrawLine(p6, kc(3) - 150, kc(4) - 150, kc(3) + 150, kc(4) + 150)
-                        iny.DrawLine(p6, kc(3) - 150, kc(4) + 150, kc(3) + 150, kc(4) - 150)
+                        CanvasGraphics.DrawLine(p6, kc(3) - 150, kc(4) - 150, kc(3) + 150, kc(4) + 150)
+                        CanvasGraphics.DrawLine(p6, kc(3) - 150, kc(4) + 150, kc(3) + 150, kc(4) - 150)
 
                     ElseIf ma.mh.CadData(k, 0) = 6 And ma.mh.CadData(k, 8) = ma.mh.Kaisu Then
 
@@ -58,8 +58,8 @@ Partial Public Class maincad
                         p6.Color = ColorTranslator.FromOle(RGB(255, 0, 0))
                         p6.Width = 40
 
-                        iny.DrawLine(p6, kc(1) - 150, kc(2) - 150, kc(1) + 150, kc(2) + 150)
-                        iny.DrawLine(p6, kc(1) - 150, kc(2) + 150, kc(1) + 150, kc(2) - 150)
+                        CanvasGraphics.DrawLine(p6, kc(1) - 150, kc(2) - 150, kc(1) + 150, kc(2) + 150)
+                        CanvasGraphics.DrawLine(p6, kc(1) - 150, kc(2) + 150, kc(1) + 150, kc(2) - 150)
 
                     ElseIf ma.mh.CadData(k, 0) = 41 And ma.mh.CadData(k, 8) = ma.mh.Kaisu Then
 
@@ -70,10 +70,10 @@ Partial Public Class maincad
                         p6.Color = ColorTranslator.FromOle(RGB(255, 0, 0))
                         p6.Width = 40
 
-                        iny.DrawLine(p6, kc(1) - 150, kc(2) - 150, kc(1) + 150, kc(2) + 150)
-                        iny.DrawLine(p6, kc(1) - 150, kc(2) + 150, kc(1) + 150, kc(2) - 150)
-                        iny.DrawLine(p6, kc(3) - 150, kc(4) - 150, kc(3) + 150, kc(4) + 150)
-                        iny.DrawLine(p6, kc(3) - 150, kc(4) + 150, kc(3) + 150, kc(4) - 150)
+                        CanvasGraphics.DrawLine(p6, kc(1) - 150, kc(2) - 150, kc(1) + 150, kc(2) + 150)
+                        CanvasGraphics.DrawLine(p6, kc(1) - 150, kc(2) + 150, kc(1) + 150, kc(2) - 150)
+                        CanvasGraphics.DrawLine(p6, kc(3) - 150, kc(4) - 150, kc(3) + 150, kc(4) + 150)
+                        CanvasGraphics.DrawLine(p6, kc(3) - 150, kc(4) + 150, kc(3) + 150, kc(4) - 150)
 
                     End If
 
@@ -100,10 +100,10 @@ Partial Public Class maincad
                             p6.Color = ColorTranslator.FromOle(RGB(255, 0, 0))
                             p6.Width = 40
 
-                            iny.DrawLine(p6, kc(1) - 150, kc(2) - 150, kc(1) + 150, kc(2) + 150)
-                            iny.DrawLine(p6, kc(1) - 150, kc(2) + 150, kc(1) + 150, kc(2) - 150)
-                            iny.DrawLine(p6, kc(3) - 150, kc(4) - 150, kc(3) + 150, kc(4) + 150)
-                            iny.DrawLine(p6, kc(3) - 150, kc(4) + 150, kc(3) + 150, kc(4) - 150)
+                            CanvasGraphics.DrawLine(p6, kc(1) - 150, kc(2) - 150, kc(1) + 150, kc(2) + 150)
+                            CanvasGraphics.DrawLine(p6, kc(1) - 150, kc(2) + 150, kc(1) + 150, kc(2) - 150)
+                            CanvasGraphics.DrawLine(p6, kc(3) - 150, kc(4) - 150, kc(3) + 150, kc(4) + 150)
+                            CanvasGraphics.DrawLine(p6, kc(3) - 150, kc(4) + 150, kc(3) + 150, kc(4) - 150)
 
                         ElseIf ma.mh.CadData(k, 0) = 6 And ma.mh.CadData(k, 8) = ma.mh.Kaisu Then
 
@@ -114,8 +114,8 @@ Partial Public Class maincad
                             p6.Color = ColorTranslator.FromOle(RGB(255, 0, 0))
                             p6.Width = 40
 
-                            iny.DrawLine(p6, kc(1) - 150, kc(2) - 150, kc(1) + 150, kc(2) + 150)
-                            iny.DrawLine(p6, kc(1) - 150, kc(2) + 150, kc(1) + 150, kc(2) - 150)
+                            CanvasGraphics.DrawLine(p6, kc(1) - 150, kc(2) - 150, kc(1) + 150, kc(2) + 150)
+                            CanvasGraphics.DrawLine(p6, kc(1) - 150, kc(2) + 150, kc(1) + 150, kc(2) - 150)
 
                         ElseIf ma.mh.CadData(k, 0) = 41 And ma.mh.CadData(k, 8) = ma.mh.Kaisu Then
 
@@ -126,10 +126,10 @@ Partial Public Class maincad
                             p6.Color = ColorTranslator.FromOle(RGB(255, 0, 0))
                             p6.Width = 40
 
-                            iny.DrawLine(p6, kc(1) - 150, kc(2) - 150, kc(1) + 150, kc(2) + 150)
-                            iny.DrawLine(p6, kc(1) - 150, kc(2) + 150, kc(1) + 150, kc(2) - 150)
-                            iny.DrawLine(p6, kc(3) - 150, kc(4) - 150, kc(3) + 150, kc(4) + 150)
-                            iny.DrawLine(p6, kc(3) - 150, kc(4) + 150, kc(3) + 150, kc(4) - 150)
+                            CanvasGraphics.DrawLine(p6, kc(1) - 150, kc(2) - 150, kc(1) + 150, kc(2) + 150)
+                            CanvasGraphics.DrawLine(p6, kc(1) - 150, kc(2) + 150, kc(1) + 150, kc(2) - 150)
+                            CanvasGraphics.DrawLine(p6, kc(3) - 150, kc(4) - 150, kc(3) + 150, kc(4) + 150)
+                            CanvasGraphics.DrawLine(p6, kc(3) - 150, kc(4) + 150, kc(3) + 150, kc(4) - 150)
 
                         ElseIf ma.mh.CadData(k, 0) = 8 Then
 
@@ -143,7 +143,7 @@ Partial Public Class maincad
                             ' test does not check the floor. The circle has radius 250 around the
                             ' point: (1000, 2000) gives a bounding box starting at (750, 1750),
                             ' 500 wide.
-                            iny.DrawEllipse(p6, kc(1) - 250, kc(2) - 250, 500, 500)
+                            CanvasGraphics.DrawEllipse(p6, kc(1) - 250, kc(2) - 250, 500, 500)
 
                         End If
 
@@ -164,8 +164,8 @@ Partial Public Class maincad
 
                                 ' Both points of a two-point record get a grey square, using brush
                                 ' p7.
-                                iny.FillRectangle(p7, kc(1) - 100, kc(2) - 100, 200, 200)
-                                iny.FillRectangle(p7, kc(3) - 100, kc(4) - 100, 200, 200)
+                                CanvasGraphics.FillRectangle(p7, kc(1) - 100, kc(2) - 100, 200, 200)
+                                CanvasGraphics.FillRectangle(p7, kc(3) - 100, kc(4) - 100, 200, 200)
 
                             ElseIf ma.mh.CadData(k, 0) = 6 And ma.mh.CadData(k, 8) = ma.mh.Kaisu + 1 Then
 
@@ -174,7 +174,7 @@ Partial Public Class maincad
                                 Next
 
 
-                                iny.FillRectangle(p7, kc(1) - 100, kc(2) - 100, 200, 200)
+                                CanvasGraphics.FillRectangle(p7, kc(1) - 100, kc(2) - 100, 200, 200)
 
                             ElseIf ma.mh.CadData(k, 0) = 41 And ma.mh.CadData(k, 8) = ma.mh.Kaisu + 1 Then
 
@@ -183,8 +183,8 @@ Partial Public Class maincad
                                 Next
 
 
-                                iny.FillRectangle(p7, kc(1) - 100, kc(2) - 100, 200, 200)
-                                iny.FillRectangle(p7, kc(3) - 100, kc(4) - 100, 200, 200)
+                                CanvasGraphics.FillRectangle(p7, kc(1) - 100, kc(2) - 100, 200, 200)
+                                CanvasGraphics.FillRectangle(p7, kc(3) - 100, kc(4) - 100, 200, 200)
 
                             End If
 
@@ -209,10 +209,10 @@ Partial Public Class maincad
                             p6.Color = ColorTranslator.FromOle(RGB(255, 0, 0))
                             p6.Width = 40
 
-                            iny.DrawLine(p6, kc(1) - 150, kc(2) - 150, kc(1) + 150, kc(2) + 150)
-                            iny.DrawLine(p6, kc(1) - 150, kc(2) + 150, kc(1) + 150, kc(2) - 150)
-                            iny.DrawLine(p6, kc(3) - 150, kc(4) - 150, kc(3) + 150, kc(4) + 150)
-                            iny.DrawLine(p6, kc(3) - 150, kc(4) + 150, kc(3) + 150, kc(4) - 150)
+                            CanvasGraphics.DrawLine(p6, kc(1) - 150, kc(2) - 150, kc(1) + 150, kc(2) + 150)
+                            CanvasGraphics.DrawLine(p6, kc(1) - 150, kc(2) + 150, kc(1) + 150, kc(2) - 150)
+                            CanvasGraphics.DrawLine(p6, kc(3) - 150, kc(4) - 150, kc(3) + 150, kc(4) + 150)
+                            CanvasGraphics.DrawLine(p6, kc(3) - 150, kc(4) + 150, kc(3) + 150, kc(4) - 150)
 
 
                         ElseIf ma.mh.CadData(k, 0) = 6 And ma.mh.CadData(k, 8) = ma.mh.Kaisu Then
@@ -224,8 +224,8 @@ Partial Public Class maincad
                             p6.Color = ColorTranslator.FromOle(RGB(255, 0, 0))
                             p6.Width = 40
 
-                            iny.DrawLine(p6, kc(1) - 150, kc(2) - 150, kc(1) + 150, kc(2) + 150)
-                            iny.DrawLine(p6, kc(1) - 150, kc(2) + 150, kc(1) + 150, kc(2) - 150)
+                            CanvasGraphics.DrawLine(p6, kc(1) - 150, kc(2) - 150, kc(1) + 150, kc(2) + 150)
+                            CanvasGraphics.DrawLine(p6, kc(1) - 150, kc(2) + 150, kc(1) + 150, kc(2) - 150)
 
                         ElseIf ma.mh.CadData(k, 0) = 41 And ma.mh.CadData(k, 8) = ma.mh.Kaisu Then
 
@@ -236,10 +236,10 @@ Partial Public Class maincad
                             p6.Color = ColorTranslator.FromOle(RGB(255, 0, 0))
                             p6.Width = 40
 
-                            iny.DrawLine(p6, kc(1) - 150, kc(2) - 150, kc(1) + 150, kc(2) + 150)
-                            iny.DrawLine(p6, kc(1) - 150, kc(2) + 150, kc(1) + 150, kc(2) - 150)
-                            iny.DrawLine(p6, kc(3) - 150, kc(4) - 150, kc(3) + 150, kc(4) + 150)
-                            iny.DrawLine(p6, kc(3) - 150, kc(4) + 150, kc(3) + 150, kc(4) - 150)
+                            CanvasGraphics.DrawLine(p6, kc(1) - 150, kc(2) - 150, kc(1) + 150, kc(2) + 150)
+                            CanvasGraphics.DrawLine(p6, kc(1) - 150, kc(2) + 150, kc(1) + 150, kc(2) - 150)
+                            CanvasGraphics.DrawLine(p6, kc(3) - 150, kc(4) - 150, kc(3) + 150, kc(4) + 150)
+                            CanvasGraphics.DrawLine(p6, kc(3) - 150, kc(4) + 150, kc(3) + 150, kc(4) - 150)
 
                         ElseIf ma.mh.CadData(k, 0) = 8 Then
 
@@ -248,7 +248,7 @@ Partial Public Class maincad
                                 kc(ic) = Int(Val(ma.mh.CadData(k, ic)))
                             Next
                             p6.Color = ColorTranslator.FromOle(RGB(100, 100, 100))
-                            iny.DrawEllipse(p6, kc(1) - 250, kc(2) - 250, 500, 500)
+                            CanvasGraphics.DrawEllipse(p6, kc(1) - 250, kc(2) - 250, 500, 500)
 
                         End If
 

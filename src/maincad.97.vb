@@ -2,10 +2,10 @@ Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Draws the current floor (column 8 equal to mh.Kaisu) in dark gray onto iny. Column 0 holds
+    ''' Draws the current floor (column 8 equal to mh.Kaisu) in dark gray onto CanvasGraphics. Column 0 holds
     ''' the record type and columns 1 to 4 hold x1, y1, x2, y2.
     ''' </summary>
-    Private Sub tou()
+    Private Sub DrawCurrentFloorGrey()
         Dim a As Pen
         a = New Pen(ColorTranslator.FromOle(RGB(100, 100, 100)))
         Dim is1 As Integer
@@ -29,7 +29,7 @@ Partial Public Class maincad
                             r.Y = Int(Math.Min(Val(mh.CadData(is1, 2)), Val(mh.CadData(is1, 4))))
                             r.Width = 150
                             r.Height = Int(Math.Abs(Val(mh.CadData(is1, 2)) - Val(mh.CadData(is1, 4))))
-                            iny.DrawRectangle(a, r)
+                            CanvasGraphics.DrawRectangle(a, r)
                         Else
                             ' Equal y coordinates give a 150-tall outline centered on the line,
                             ' running from the smaller x.
@@ -38,7 +38,7 @@ Partial Public Class maincad
                                 r.Y = Int(Val(mh.CadData(is1, 2))) - 75
                                 r.Width = Int(Math.Abs(Val(mh.CadData(is1, 1)) - Val(mh.CadData(is1, 3))))
                                 r.Height = 150
-                                iny.DrawRectangle(a, r)
+                                CanvasGraphics.DrawRectangle(a, r)
                             Else
                                 ' Only slanted segments reach here, because equal x was caught
                                 ' above, so the length is never zero. (v6, -v5) is a perpendicular
@@ -54,10 +54,10 @@ Partial Public Class maincad
                                 v(6) = Int(n * k)
                                 ' These are the two long sides and the two end caps of a 150-wide
                                 ' band around the segment.
-                                iny.DrawLine(a, v(1) + v(6), v(2) - v(5), v(3) + v(6), v(4) - v(5))
-                                iny.DrawLine(a, v(1) - v(6), v(2) + v(5), v(3) - v(6), v(4) + v(5))
-                                iny.DrawLine(a, v(1) + v(6), v(2) - v(5), v(1) - v(6), v(2) + v(5))
-                                iny.DrawLine(a, v(3) + v(6), v(4) - v(5), v(3) - v(6), v(4) + v(5))
+                                CanvasGraphics.DrawLine(a, v(1) + v(6), v(2) - v(5), v(3) + v(6), v(4) - v(5))
+                                CanvasGraphics.DrawLine(a, v(1) - v(6), v(2) + v(5), v(3) - v(6), v(4) + v(5))
+                                CanvasGraphics.DrawLine(a, v(1) + v(6), v(2) - v(5), v(1) - v(6), v(2) + v(5))
+                                CanvasGraphics.DrawLine(a, v(3) + v(6), v(4) - v(5), v(3) - v(6), v(4) + v(5))
                             End If
                         End If
                     End If
@@ -69,24 +69,24 @@ Partial Public Class maincad
                         For ip = 1 To 4
                             v(ip) = Int(Val(mh.CadData(is1, ip)))
                         Next ip
-                        iny.DrawLine(a, v(1), v(2), v(3), v(4))
-                        iny.FillRectangle(novArea, v(1) - 80, v(2) - 80, 160, 160)
-                        iny.FillRectangle(novArea, v(3) - 80, v(4) - 80, 160, 160)
+                        CanvasGraphics.DrawLine(a, v(1), v(2), v(3), v(4))
+                        CanvasGraphics.FillRectangle(novArea, v(1) - 80, v(2) - 80, 160, 160)
+                        CanvasGraphics.FillRectangle(novArea, v(3) - 80, v(4) - 80, 160, 160)
                     Else
                         ' Type 6 uses only columns 1 and 2, so it fills a single 160 square.
                         If mh.CadData(is1, 8) = mh.Kaisu And mh.CadData(is1, 0) = 6 Then '線分か？
                             For ip = 1 To 2
                                 v(ip) = Int(Val(mh.CadData(is1, ip)))
                             Next ip
-                            iny.FillRectangle(novArea, v(1) - 80, v(2) - 80, 160, 160)
+                            CanvasGraphics.FillRectangle(novArea, v(1) - 80, v(2) - 80, 160, 160)
                         Else
                             ' Type 41 fills the end squares without drawing the line between them.
                             If mh.CadData(is1, 8) = mh.Kaisu And mh.CadData(is1, 0) = 41 Then '線分か？
                                 For ip = 1 To 4
                                     v(ip) = Int(Val(mh.CadData(is1, ip)))
                                 Next ip
-                                iny.FillRectangle(novArea, v(1) - 80, v(2) - 80, 160, 160)
-                                iny.FillRectangle(novArea, v(3) - 80, v(4) - 80, 160, 160)
+                                CanvasGraphics.FillRectangle(novArea, v(1) - 80, v(2) - 80, 160, 160)
+                                CanvasGraphics.FillRectangle(novArea, v(3) - 80, v(4) - 80, 160, 160)
                             Else
                                 ' Circles are drawn whatever their floor, since column 8 is not
                                 ' tested. With the frame-wall style, circles and type 9 are never
@@ -97,7 +97,7 @@ Partial Public Class maincad
                                         v(ip) = Int(Val(mh.CadData(is1, ip)))
                                     Next ip
                                     ' Circle of radius 250 centered on the point.
-                                    iny.DrawEllipse(a, v(1) - 250, v(2) - 250, 500, 500)
+                                    CanvasGraphics.DrawEllipse(a, v(1) - 250, v(2) - 250, 500, 500)
                                 Else
                                     If mh.CadData(is1, 8) = mh.Kaisu And mh.CadData(is1, 0) = 9 Then '矩形
                                         a.Width = 1
@@ -105,7 +105,7 @@ Partial Public Class maincad
                                             v(ip) = Int(Val(mh.CadData(is1, ip)))
                                         Next ip
                                         ' 560 square centered on the point.
-                                        iny.DrawRectangle(a, v(1) - 280, v(2) - 280, 560, 560)
+                                        CanvasGraphics.DrawRectangle(a, v(1) - 280, v(2) - 280, 560, 560)
                                     End If
                                 End If
                             End If
@@ -120,9 +120,9 @@ Partial Public Class maincad
 
     ''' <summary>
     ''' Draws the floor below or above in a lighter gray. For the current floor it returns at once,
-    ''' because tou draws that one. If no radio is checked, kA stays 0.
+    ''' because DrawCurrentFloorGrey draws that one. If no radio is checked, kA stays 0.
     ''' </summary>
-    Private Sub top_()
+    Private Sub DrawChosenFloorGrey()
         Dim a, b As Pen 'ペン及び初期化
         a = New Pen(ColorTranslator.FromOle(RGB(178, 178, 178)))
         b = New Pen(ColorTranslator.FromOle(RGB(255, 255, 255)))
@@ -154,7 +154,7 @@ Partial Public Class maincad
                         For ip = 1 To 4
                             v(ip) = Int(Val(mh.CadData(is1, ip)))
                         Next ip
-                        iny.DrawLine(a, v(1), v(2), v(3), v(4))
+                        CanvasGraphics.DrawLine(a, v(1), v(2), v(3), v(4))
                     End If
                 End If
             Next is1
@@ -165,11 +165,11 @@ Partial Public Class maincad
                         For ip = 1 To 4
                             v(ip) = Int(Val(mh.CadData(is1, ip)))
                         Next ip
-                        iny.DrawLine(b, v(1), v(2), v(3), v(4))
+                        CanvasGraphics.DrawLine(b, v(1), v(2), v(3), v(4))
                     End If
                 End If
             Next is1
-            ' Same drawing as tou, but for the records of floor kA.
+            ' Same drawing as DrawCurrentFloorGrey, but for the records of floor kA.
             For is1 = 1 To mh.LineCount
                 If Radio枠組壁工法.Checked Then
                     a.Width = 40
@@ -179,14 +179,14 @@ Partial Public Class maincad
                             r.Y = Int(Math.Min(Val(mh.CadData(is1, 2)), Val(mh.CadData(is1, 4))))
                             r.Width = 150
                             r.Height = Int(Math.Abs(Val(mh.CadData(is1, 2)) - Val(mh.CadData(is1, 4))))
-                            iny.DrawRectangle(a, r)
+                            CanvasGraphics.DrawRectangle(a, r)
                         Else
                             If mh.CadData(is1, 2) = mh.CadData(is1, 4) Then '縦
                                 r.X = Int(Math.Min(Val(mh.CadData(is1, 1)), Val(mh.CadData(is1, 3))))
                                 r.Y = Int(Val(mh.CadData(is1, 2))) - 75
                                 r.Width = Int(Math.Abs(Val(mh.CadData(is1, 1)) - Val(mh.CadData(is1, 3))))
                                 r.Height = 150
-                                iny.DrawRectangle(a, r)
+                                CanvasGraphics.DrawRectangle(a, r)
                             Else
                                 m = Val(mh.CadData(is1, 1)) - Val(mh.CadData(is1, 3))
                                 n = Val(mh.CadData(is1, 2)) - Val(mh.CadData(is1, 4))
@@ -196,10 +196,10 @@ Partial Public Class maincad
                                 Next ip
                                 v(5) = Int(m * k)
                                 v(6) = Int(n * k)
-                                iny.DrawLine(a, v(1) + v(6), v(2) - v(5), v(3) + v(6), v(4) - v(5))
-                                iny.DrawLine(a, v(1) - v(6), v(2) + v(5), v(3) - v(6), v(4) + v(5))
-                                iny.DrawLine(a, v(1) + v(6), v(2) - v(5), v(1) - v(6), v(2) + v(5))
-                                iny.DrawLine(a, v(3) + v(6), v(4) - v(5), v(3) - v(6), v(4) + v(5))
+                                CanvasGraphics.DrawLine(a, v(1) + v(6), v(2) - v(5), v(3) + v(6), v(4) - v(5))
+                                CanvasGraphics.DrawLine(a, v(1) - v(6), v(2) + v(5), v(3) - v(6), v(4) + v(5))
+                                CanvasGraphics.DrawLine(a, v(1) + v(6), v(2) - v(5), v(1) - v(6), v(2) + v(5))
+                                CanvasGraphics.DrawLine(a, v(3) + v(6), v(4) - v(5), v(3) - v(6), v(4) + v(5))
                             End If
                         End If
                     End If
@@ -209,36 +209,36 @@ Partial Public Class maincad
                         For ip = 1 To 4
                             v(ip) = Int(Val(mh.CadData(is1, ip)))
                         Next ip
-                        iny.DrawLine(a, v(1), v(2), v(3), v(4))
-                        iny.FillRectangle(novArea, v(1) - 80, v(2) - 80, 160, 160)
-                        iny.FillRectangle(novArea, v(3) - 80, v(4) - 80, 160, 160)
+                        CanvasGraphics.DrawLine(a, v(1), v(2), v(3), v(4))
+                        CanvasGraphics.FillRectangle(novArea, v(1) - 80, v(2) - 80, 160, 160)
+                        CanvasGraphics.FillRectangle(novArea, v(3) - 80, v(4) - 80, 160, 160)
                     Else
                         If mh.CadData(is1, 8) = kA And mh.CadData(is1, 0) = 6 Then '線分か？
                             For ip = 1 To 2
                                 v(ip) = Int(Val(mh.CadData(is1, ip)))
                             Next ip
-                            iny.FillRectangle(novArea, v(1) - 80, v(2) - 80, 160, 160)
+                            CanvasGraphics.FillRectangle(novArea, v(1) - 80, v(2) - 80, 160, 160)
                         Else
                             If mh.CadData(is1, 8) = kA And mh.CadData(is1, 0) = 41 Then '線分か？
                                 For ip = 1 To 4
                                     v(ip) = Int(Val(mh.CadData(is1, ip)))
                                 Next ip
-                                iny.FillRectangle(novArea, v(1) - 80, v(2) - 80, 160, 160)
-                                iny.FillRectangle(novArea, v(3) - 80, v(4) - 80, 160, 160)
+                                CanvasGraphics.FillRectangle(novArea, v(1) - 80, v(2) - 80, 160, 160)
+                                CanvasGraphics.FillRectangle(novArea, v(3) - 80, v(4) - 80, 160, 160)
                             Else
                                 If mh.CadData(is1, 0) = 8 Then '円
                                     a.Width = 1
                                     For ip = 1 To 2
                                         v(ip) = Int(Val(mh.CadData(is1, ip)))
                                     Next ip
-                                    iny.DrawEllipse(a, v(1) - 250, v(2) - 250, 500, 500)
+                                    CanvasGraphics.DrawEllipse(a, v(1) - 250, v(2) - 250, 500, 500)
                                 Else
                                     If mh.CadData(is1, 8) = kA And mh.CadData(is1, 0) = 9 Then '矩形
                                         a.Width = 1
                                         For ip = 1 To 2
                                             v(ip) = Int(Val(mh.CadData(is1, ip)))
                                         Next ip
-                                        iny.DrawRectangle(a, v(1) - 280, v(2) - 280, 560, 560)
+                                        CanvasGraphics.DrawRectangle(a, v(1) - 280, v(2) - 280, 560, 560)
                                     End If
                                 End If
                             End If

@@ -5,7 +5,7 @@ Partial Public Class maincad
     ''' Draws the floor below (Kaisu - 1) in grey, then each wall of the current floor in red or
     ''' blue from the support check. Post-and-beam also checks a column at each wall end.
     ''' </summary>
-    Private Sub too()
+    Private Sub DrawTyokkaSupportCheck()
         Dim ka As Rectangle
         Dim a() As Integer, i As Integer, b, c, ttt
         Dim k As Integer
@@ -29,13 +29,13 @@ Partial Public Class maincad
                         ka.Y = Int(Math.Min(Val(mh.CadData(i, 2)), Val(mh.CadData(i, 4))))
                         ka.Width = 150
                         ka.Height = Int(Math.Abs(Val(mh.CadData(i, 2)) - Val(mh.CadData(i, 4))))
-                        iny.DrawRectangle(iP, ka)
+                        CanvasGraphics.DrawRectangle(iP, ka)
                     ElseIf mh.CadData(i, 2) = mh.CadData(i, 4) Then
                         ka.X = Int(Math.Min(Val(mh.CadData(i, 1)), Val(mh.CadData(i, 3))))
                         ka.Y = Int(Val(mh.CadData(i, 2))) - 75
                         ka.Width = Int(Math.Abs(Val(mh.CadData(i, 1)) - Val(mh.CadData(i, 3))))
                         ka.Height = 150
-                        iny.DrawRectangle(iP, ka)
+                        CanvasGraphics.DrawRectangle(iP, ka)
                     Else
                         b = Val(mh.CadData(i, 1)) - Val(mh.CadData(i, 3)) '増減分
                         c = Val(mh.CadData(i, 2)) - Val(mh.CadData(i, 4)) '増減分
@@ -53,10 +53,10 @@ Partial Public Class maincad
                         ' The offset (a(6), -a(5)) is at right angles to the wall. These two lines
                         ' are the long sides, one offset each way, and the next two close the
                         ' ends.
-                        iny.DrawLine(iP, a(1) + a(6), a(2) - a(5), a(3) + a(6), a(4) - a(5))
-                        iny.DrawLine(iP, a(1) - a(6), a(2) + a(5), a(3) - a(6), a(4) + a(5))
-                        iny.DrawLine(iP, a(1) + a(6), a(2) - a(5), a(1) - a(6), a(2) + a(5))
-                        iny.DrawLine(iP, a(3) + a(6), a(4) - a(5), a(3) - a(6), a(4) + a(5))
+                        CanvasGraphics.DrawLine(iP, a(1) + a(6), a(2) - a(5), a(3) + a(6), a(4) - a(5))
+                        CanvasGraphics.DrawLine(iP, a(1) - a(6), a(2) + a(5), a(3) - a(6), a(4) + a(5))
+                        CanvasGraphics.DrawLine(iP, a(1) + a(6), a(2) - a(5), a(1) - a(6), a(2) + a(5))
+                        CanvasGraphics.DrawLine(iP, a(3) + a(6), a(4) - a(5), a(3) - a(6), a(4) + a(5))
                     End If
                 End If
             Else
@@ -65,20 +65,20 @@ Partial Public Class maincad
                     For k = 1 To 4
                         a(k) = Int(Val(mh.CadData(i, k)))
                     Next
-                    iny.DrawLine(iP, a(1), a(2), a(3), a(4))
-                    iny.FillRectangle(iB, a(1) - 80, a(2) - 80, 160, 160)
-                    iny.FillRectangle(iB, a(3) - 80, a(4) - 80, 160, 160)
+                    CanvasGraphics.DrawLine(iP, a(1), a(2), a(3), a(4))
+                    CanvasGraphics.FillRectangle(iB, a(1) - 80, a(2) - 80, 160, 160)
+                    CanvasGraphics.FillRectangle(iB, a(3) - 80, a(4) - 80, 160, 160)
                 ElseIf mh.CadData(i, 8) = mh.Kaisu - 1 And mh.CadData(i, 0) = 6 Then
                     For k = 1 To 2
                         a(k) = Int(Val(mh.CadData(i, k)))
                     Next
-                    iny.FillRectangle(iB, a(1) - 80, a(2) - 80, 160, 160)
+                    CanvasGraphics.FillRectangle(iB, a(1) - 80, a(2) - 80, 160, 160)
                 ElseIf mh.CadData(i, 8) = mh.Kaisu - 1 And mh.CadData(i, 0) = 41 Then
                     For k = 1 To 4
                         a(k) = Int(Val(mh.CadData(i, k)))
                     Next
-                    iny.FillRectangle(iB, a(1) - 80, a(2) - 80, 160, 160)
-                    iny.FillRectangle(iB, a(3) - 80, a(4) - 80, 160, 160)
+                    CanvasGraphics.FillRectangle(iB, a(1) - 80, a(2) - 80, 160, 160)
+                    CanvasGraphics.FillRectangle(iB, a(3) - 80, a(4) - 80, 160, 160)
                 ElseIf mh.CadData(i, 0) = 8 Then
                     ' The same pen is reused across iterations, so each branch that strokes sets
                     ' its own width. Types 6 and 41 only fill.
@@ -86,13 +86,13 @@ Partial Public Class maincad
                     For k = 1 To 2
                         a(k) = Int(Val(mh.CadData(i, k)))
                     Next
-                    iny.DrawEllipse(iP, a(1) - 250, a(2) - 250, 500, 500)
+                    CanvasGraphics.DrawEllipse(iP, a(1) - 250, a(2) - 250, 500, 500)
                 ElseIf mh.CadData(i, 8) = mh.Kaisu - 1 And mh.CadData(i, 0) = 9 Then
                     iP.Width = 1
                     For k = 1 To 2
                         a(k) = Int(Val(mh.CadData(i, k)))
                     Next
-                    iny.DrawRectangle(iP, a(1) - 280, a(2) - 280, 560, 560)
+                    CanvasGraphics.DrawRectangle(iP, a(1) - 280, a(2) - 280, 560, 560)
                 End If
             End If
         Next
@@ -148,13 +148,13 @@ Partial Public Class maincad
                         ka.Y = Int(Math.Min(Val(mh.CadData(i, 2)), Val(mh.CadData(i, 4))))
                         ka.Width = 150
                         ka.Height = Int(Math.Abs(Val(mh.CadData(i, 2)) - Val(mh.CadData(i, 4))))
-                        iny.DrawRectangle(iP, ka)
+                        CanvasGraphics.DrawRectangle(iP, ka)
                     ElseIf mh.CadData(i, 2) = mh.CadData(i, 4) Then
                         ka.X = Int(Math.Min(Val(mh.CadData(i, 1)), Val(mh.CadData(i, 3))))
                         ka.Y = Int(Val(mh.CadData(i, 2))) - 75
                         ka.Width = Int(Math.Abs(Val(mh.CadData(i, 1)) - Val(mh.CadData(i, 3))))
                         ka.Height = 150
-                        iny.DrawRectangle(iP, ka)
+                        CanvasGraphics.DrawRectangle(iP, ka)
                     Else
                         b = Val(mh.CadData(i, 1)) - Val(mh.CadData(i, 3)) '増減分
                         c = Val(mh.CadData(i, 2)) - Val(mh.CadData(i, 4)) '増減分
@@ -164,10 +164,10 @@ Partial Public Class maincad
                         Next
                         a(5) = Int(b * ttt)
                         a(6) = Int(c * ttt)
-                        iny.DrawLine(iP, a(1) + a(6), a(2) - a(5), a(3) + a(6), a(4) - a(5))
-                        iny.DrawLine(iP, a(1) - a(6), a(2) + a(5), a(3) - a(6), a(4) + a(5))
-                        iny.DrawLine(iP, a(1) + a(6), a(2) - a(5), a(1) - a(6), a(2) + a(5))
-                        iny.DrawLine(iP, a(3) + a(6), a(4) - a(5), a(3) - a(6), a(4) + a(5))
+                        CanvasGraphics.DrawLine(iP, a(1) + a(6), a(2) - a(5), a(3) + a(6), a(4) - a(5))
+                        CanvasGraphics.DrawLine(iP, a(1) - a(6), a(2) + a(5), a(3) - a(6), a(4) + a(5))
+                        CanvasGraphics.DrawLine(iP, a(1) + a(6), a(2) - a(5), a(1) - a(6), a(2) + a(5))
+                        CanvasGraphics.DrawLine(iP, a(3) + a(6), a(4) - a(5), a(3) - a(6), a(4) + a(5))
                     End If
                 End If
             Else
@@ -211,7 +211,7 @@ Partial Public Class maincad
                     For k = 1 To 4
                         a(k) = Int(Val(mh.CadData(i, k)))
                     Next
-                    iny.DrawLine(iP, a(1), a(2), a(3), a(4))
+                    CanvasGraphics.DrawLine(iP, a(1), a(2), a(3), a(4))
                 End If
             End If
         Next
@@ -244,7 +244,7 @@ Partial Public Class maincad
                 Next
                 ' This 200 square covers the 160 grey square drawn at the same spot for the floor
                 ' below.
-                iny.FillRectangle(iB, a(1) - 100, a(2) - 100, 200, 200)
+                CanvasGraphics.FillRectangle(iB, a(1) - 100, a(2) - 100, 200, 200)
             End If
 
             If mh.CadData(i, 8) = mh.Kaisu And (mh.CadData(i, 0) = 4 Or mh.CadData(i, 0) = 41) Then
@@ -265,7 +265,7 @@ Partial Public Class maincad
                     ' Uses k + 2 to read columns 3 and 4, the second endpoint.
                     a(k) = Int(Val(mh.CadData(i, k + 2)))
                 Next
-                iny.FillRectangle(iB, a(1) - 100, a(2) - 100, 200, 200)
+                CanvasGraphics.FillRectangle(iB, a(1) - 100, a(2) - 100, 200, 200)
             End If
         Next
         iB.Dispose()

@@ -2,12 +2,12 @@ Partial Public Class maincad
     Inherits Form
 
     ''' <summary>
-    ''' The board's Graphics: the one GamenSaihyoji takes from main_bord's image as iny, with its
+    ''' The board's Graphics: the one GamenSaihyoji takes from main_bord's image as CanvasGraphics, with its
     ''' translation and scale already set.
     ''' </summary>
     Private ReadOnly Property cad As Graphics
         Get
-            Return iny
+            Return CanvasGraphics
         End Get
     End Property
 #Region "通り芯線と通り芯記号の表示"
@@ -38,7 +38,7 @@ Partial Public Class maincad
         jmojifont = New Font(ml.kty, fsize, FontStyle.Regular)
         sf = New StringFormat
 
-        Call tpg()
+        Call CalcJusin()
 
         ' With no lines, the composite-frame pass below is skipped as well.
         If mh.LineCount = 0 Then
@@ -268,11 +268,11 @@ Partial Public Class maincad
             End If
         Next ProNumTori
 
-        ' This runs after every label, so the frames drawn by tjb go on top. tjb gets the line
+        ' This runs after every label, so the frames drawn by DrawKabeRecordLabel go on top. DrawKabeRecordLabel gets the line
         ' index through ipj, not through a parameter.
         For ProNumTori = 1 To mh.LineCount '通り芯複合材の枠を表示
             If mh.CadData(ProNumTori, 8) = mh.Kaisu And mh.CadData(ProNumTori, 0) = 41 And mh.CadData(ProNumTori, 7) = 5 Then
-                ipj = ProNumTori : Call tjb()
+                ipj = ProNumTori : Call DrawKabeRecordLabel()
             End If
         Next ProNumTori
         jmojifont.Dispose() : sf.Dispose() : Syasenpen.Dispose() : Syasen0BR.Dispose()

@@ -46,7 +46,7 @@ Partial Public Class maincad
     Friend WithEvents Panel組Radio積雪20 As System.Windows.Forms.Panel
 
     <System.Diagnostics.DebuggerStepThrough()> _
-    Private Sub tbz()
+    Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
         Me.StatusStrip1 = New System.Windows.Forms.StatusStrip()
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()

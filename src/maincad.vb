@@ -23,7 +23,7 @@ Partial Public Class maincad
     Dim iiu As Integer = 1
     Dim iiv As Integer = 0
     Dim iiw As Integer = 0
-    Dim iix As Boolean = False
+    Dim AutoCalcRunning As Boolean = False
     Dim ijb As Integer = 0
     Dim ijn As Object = 0                     'BLOCK_NAME_4
     Dim ijo As Object = 0                     'BLOCK_NAME_3
@@ -59,7 +59,7 @@ Partial Public Class maincad
     Dim ilo(9) As Object
     ''' <summary>
     ''' Field initializers such as this one run on every construction, before the constructor body
-    ''' calls tbz().
+    ''' calls InitializeComponent().
     ''' </summary>
     Dim imf As String = ma.ml.ΘФ()
     Dim img As Integer = 0
@@ -70,7 +70,7 @@ Partial Public Class maincad
     Dim inn(7) As Object
     Dim ino(4) As Object
     Dim inp(4) As Object
-    Dim ins As Boolean = False        'CALLED_BY_MENU
+    Dim DragInProgress As Boolean = False        'CALLED_BY_MENU
     Dim ioj As Boolean = True 'SELECTED_IS_SHITEI_KUKAN
     Dim ioq(1) As Double              'OFFSET
     Dim ior(1) As Double              'XY_DBUNIT_RATE
@@ -127,7 +127,7 @@ Partial Public Class maincad
     Dim iru As Boolean = False
 
     Public Sub New()
-        tbz()
+        InitializeComponent()
     End Sub
 
     'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。

@@ -10,7 +10,7 @@ Partial Public Class maincad
     ''' Packs the area, wall length, division and column load tables, dropping rows whose column 0
     ''' is zero and keeping the rest in order.
     ''' </summary>
-    Private Sub tlq()
+    Private Sub PackMensekiLineTables()
 
         Dim k, i, j, n, m, m1 As Integer
 

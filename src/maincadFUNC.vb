@@ -3,7 +3,7 @@ Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub tjo()
+    Private Sub SelectInDragRect()
         Dim ima As Integer
         Dim imb As Integer
         Dim imc As Integer
@@ -13,20 +13,20 @@ Partial Public Class maincad
         ina = 0 '選択個数
 
         ' Example: a drag from (300,50) to (120,200) gives wxx1=120, wxx2=300, wyy1=50, wyy2=200.
-        If imi < imk Then
-            ma.mh.wxx1 = imi
-            ma.mh.wxx2 = imk
+        If DragStartX < DragEndX Then
+            ma.mh.wxx1 = DragStartX
+            ma.mh.wxx2 = DragEndX
         Else
-            ma.mh.wxx1 = imk
-            ma.mh.wxx2 = imi
+            ma.mh.wxx1 = DragEndX
+            ma.mh.wxx2 = DragStartX
         End If
 
-        If imm < imo Then
-            ma.mh.wyy1 = imm
-            ma.mh.wyy2 = imo
+        If DragStartY < DragEndY Then
+            ma.mh.wyy1 = DragStartY
+            ma.mh.wyy2 = DragEndY
         Else
-            ma.mh.wyy1 = imo
-            ma.mh.wyy2 = imm
+            ma.mh.wyy1 = DragEndY
+            ma.mh.wyy2 = DragStartY
         End If
 
         imc = 0
@@ -246,7 +246,7 @@ imefuk:
         If imd = 0 And imc > 0 Then
 
             ina = imc
-            Call tll()
+            Call CompactDrawingTables()
 
         ElseIf imd > 0 And imc = 0 Then
 

@@ -65,10 +65,10 @@ Partial Public Class maincad
             End If
         Next
 
-        ' tlq and the redraw run only when at least one row was cleared. Otherwise the user is
+        ' PackMensekiLineTables and the redraw run only when at least one row was cleared. Otherwise the user is
         ' told nothing matched and the data is left unchanged.
         If Sthini > 0 Then
-            tlq()
+            PackMensekiLineTables()
             GamenSaihyoji()
         Else
             MessageBox.Show("床面積行がありませんでした_終了します", "終了", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -97,7 +97,7 @@ Partial Public Class maincad
         Next
 
         If Sthini > 0 Then
-            tlq()
+            PackMensekiLineTables()
             GamenSaihyoji()
         Else
             MessageBox.Show("バルコニー屋根面積行がありませんでした_終了します", "終了", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -126,7 +126,7 @@ Partial Public Class maincad
         Next
 
         If Sthini > 0 Then
-            tlq()
+            PackMensekiLineTables()
             GamenSaihyoji()
         Else
             MessageBox.Show("小屋裏物置面積行がありませんでした_終了します", "終了", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -155,7 +155,7 @@ Partial Public Class maincad
         Next
 
         If Sthini > 0 Then
-            tlq()
+            PackMensekiLineTables()
             GamenSaihyoji()
         Else
             MessageBox.Show("屋根面積行がありませんでした_終了します", "終了", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -191,7 +191,7 @@ Partial Public Class maincad
         Next
 
         If Sthini > 0 Then
-            tlq()
+            PackMensekiLineTables()
             GamenSaihyoji()
         Else
             MessageBox.Show("外壁長行がありませんでした_終了します", "終了", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -221,7 +221,7 @@ Partial Public Class maincad
         Next
 
         If Sthini > 0 Then
-            tlq()
+            PackMensekiLineTables()
             GamenSaihyoji()
         Else
             MessageBox.Show("内壁長行がありませんでした_終了します", "終了", MessageBoxButtons.OK, MessageBoxIcon.Information)

@@ -3,14 +3,14 @@ Imports mh = ma.mh
 
 ' The calculation rules of the check jobs on small hand-made inputs, one test per rule, each
 ' value worked out by hand from the rule as the code states it. Not reachable here: the
-' eccentricity rule (tpa and keisan_kekka.HokoZenkaiHantei take each wall's length through the
+' eccentricity rule (CalcJuntaiKabeRyo and keisan_kekka.HokoZenkaiHantei take each wall's length through the
 ' Math member named by ml.Ґ).
 Public Class CalcRuleTests
     Public Sub New()
         Ui(AddressOf Harness.Reset)
     End Sub
 
-    ' toz: required = the larger of wind and Af × seismic factor rounded up to 0.01; storey 2
+    ' CalcHituyoKabeRyo: required = the larger of wind and Af × seismic factor rounded up to 0.01; storey 2
     ' only in a two-storey house; a storey passes (blue) when its walls reach the required length.
     <Fact>
     Public Sub WallQuantityRequiredAgainstExisting()
@@ -22,7 +22,7 @@ Public Class CalcRuleTests
                mh.Af用床面積(2) = 20 : mh.JisinRyoku(2) = 0.5 : mh.JisinjiKabeRyo(2) = 0
                mh.HuatujiKabeRyoX(1) = 5 : mh.HuatujiKabeRyoY(1) = 12
                mh.Seino_SumKabeRyoX(1) = 9.61 : mh.Seino_SumKabeRyoY(1) = 11.99
-               Invoke(f, "toz")
+               Invoke(f, "CalcHituyoKabeRyo")
                ' 33.12 × 0.29 = 9.6048 -> 961.38 -> 9.61; wind 5 is less, wind 12 is more.
                Assert.Equal(9.61, CDbl(mh.JisinjiKabeRyo(1)), 6)
                Assert.Equal(9.61, CDbl(mh.HituyoKabeRyoX(1)), 6)
@@ -32,7 +32,7 @@ Public Class CalcRuleTests
                Assert.Equal(Color.Red, f.Label壁量Ｙ.ForeColor)
                ' Two storeys: 20 × 0.5 = 10.
                mh.Kaidate = 1
-               Invoke(f, "toz")
+               Invoke(f, "CalcHituyoKabeRyo")
                Assert.Equal(10.0, CDbl(mh.JisinjiKabeRyo(2)), 6)
            End Sub)
     End Sub
@@ -54,7 +54,7 @@ Public Class CalcRuleTests
            End Sub)
     End Sub
 
-    ' tdr: the share of storey 2's wall length with a storey 1 wall under it. Each upper wall is
+    ' CalcTyokaKabeRitu: the share of storey 2's wall length with a storey 1 wall under it. Each upper wall is
     ' drawn the other way from the shorter lower wall beneath it: 1820 of 3640 = 0.5 both ways.
     <Fact>
     Public Sub WallsUnderUpperWallsCountInEitherDirection()
@@ -63,13 +63,13 @@ Public Class CalcRuleTests
                mh.Kaidate = 1 : mh.SakuzuGosa = 0 : mh.LineCount = 0
                CheckTests.Row(4, 3640, 0, 0, 0, 2, 1) : CheckTests.Row(4, 0, 0, 1820, 0, 1, 1)
                CheckTests.Row(4, 0, 3640, 0, 0, 2, 1) : CheckTests.Row(4, 0, 0, 0, 1820, 1, 1)
-               Invoke(f, "tdr")
+               Invoke(f, "CalcTyokaKabeRitu")
                Assert.Equal(0.5, CDbl(mh.TyokaKabeRituX(1)), 6)
                Assert.Equal(0.5, CDbl(mh.TyokaKabeRituY(1)), 6)
            End Sub)
     End Sub
 
-    ' tgj, two storeys with the exclusion option on and no floor-1 correction area: the floor-1
+    ' RecalcSinseiMenseki, two storeys with the exclusion option on and no floor-1 correction area: the floor-1
     ' total is the sum of its rounded parts, not the value an earlier refresh left.
     <Fact>
     Public Sub FloorOneTotalWithoutCorrectionArea()
@@ -81,7 +81,7 @@ Public Class CalcRuleTests
                mh.SumBalMenseki(1) = 0 : mh.SumKoyauraMenseki(1) = 0 : mh.SumKoyauraSakujoMenseki(1) = 0
                mh.SumOHMenseki(1) = 0 : mh.SumPochMenseki(1) = 0 : mh.SumKoryoHoseiMenseki(1) = 0
                mh.SumYukaMenseki(2) = 0 : mh.TyokuYukaMenseki(1) = 999
-               Invoke(f, "tgj")
+               Invoke(f, "RecalcSinseiMenseki")
                Assert.Equal(80.0, CDbl(mh.TyokuYukaMenseki(1)), 4)
            End Sub)
     End Sub
@@ -103,7 +103,7 @@ Public Class CalcRuleTests
            End Sub)
     End Sub
 
-    ' The quarter check (tcn: CalcJusokuMenseki, then CalcJusokuKabe) on one storey 8000 × 4000:
+    ' The quarter check (RebuildJusokuMenseki: CalcJusokuMenseki, then CalcJusokuKabe) on one storey 8000 × 4000:
     ' quarter lines x 2000/6000, y 1000/3000, so each end strip holds 8 m² of floor; the high-Y
     ' strip also has 1.2345 m² of balcony. Required = area × 15 rounded up to 0.01; existing =
     ' the walls in the strip, factor × length / 10 (a wall on the quarter line counts, one in the
@@ -128,7 +128,7 @@ Public Class CalcRuleTests
                CheckTests.Wall(0, 1000, 910, 1000, 1)     ' X wall on the quarter line: 91
                CheckTests.Wall(4000, 0, 4000, 4000, 3)    ' Y wall in the middle half
                CheckTests.Wall(8000, 0, 8000, 2000, 1.5)  ' Y wall, high-X strip: 300
-               Invoke(f, "tcn")
+               Invoke(f, "RebuildJusokuMenseki")
                Assert.Equal({8.0, 8.0, 8.0, 9.2345}, Enumerable.Range(0, 4).Select(Function(s) Math.Round(CDbl(mh.MaxTakakuMenseki(1, s)), 6)).ToArray())
                ' 8 × 15 = 120; 9.2345 × 15 = 138.5175 -> 138.52.
                Assert.Equal({120.0, 138.52, 120.0, 120.0}, {mh.HituyoKabe1P4X(1, 0), mh.HituyoKabe1P4X(1, 1), mh.HituyoKabe1P4Y(1, 0), mh.HituyoKabe1P4Y(1, 1)}.Select(Function(v) Math.Round(CDbl(v), 6)).ToArray())
@@ -148,7 +148,7 @@ Public Class CalcRuleTests
         mh.MaxWidthX2(1) = 8000
     End Sub
 
-    ' tcj, a triangle's part in the low-X strip (quarter line x 2000 of 0..8000): corners (3000, 0),
+    ' AddJusikuBalKaku3Menseki, a triangle's part in the low-X strip (quarter line x 2000 of 0..8000): corners (3000, 0),
     ' (0, 3000), (1900, 2000); its edges cross the line at y 1000 and 1818.2, so the part is
     ' (2000, 1000), (2000, 1818.2), (1900, 2000), (0, 3000): 0.9409 m², × 0.4 = 0.3763 -> 0.38.
     <Fact>
@@ -161,12 +161,12 @@ Public Class CalcRuleTests
                    CheckTests.Row(5, p(0), p(1), 0, 0, 1, 1)
                    mh.CadData(mh.LineCount, 5) = ma.ml.Text1()
                Next
-               Invoke(f, "tcj")
+               Invoke(f, "AddJusikuBalKaku3Menseki")
                Assert.Equal(0.38, CDbl(mh.JusikuBalMenseki(1, 0)), 6)
            End Sub)
     End Sub
 
-    ' tci, the same triangle as a polygonal slab with its corner beyond the line in the middle of
+    ' CalcJusikuBalMenseki, the same triangle as a polygonal slab with its corner beyond the line in the middle of
     ' the outline: both its edges are cut, 0.9409 m² -> 0.94 (no 0.4 factor for slabs).
     <Fact>
     Public Sub QuarterStripPolygonSlabPart()
@@ -178,12 +178,12 @@ Public Class CalcRuleTests
                    CheckTests.Row(500, p(0), p(1), 0, 0, 1, 1)
                    mh.CadData(mh.LineCount, 5) = ma.ml.ҹ()
                Next
-               Invoke(f, "tci")
+               Invoke(f, "CalcJusikuBalMenseki")
                Assert.Equal(0.94, CDbl(mh.JusikuBalMenseki(1, 0)), 6)
            End Sub)
     End Sub
 
-    ' CalcSideEndArea (through tci), a four-cornered group drawn as corners (1000, 0), (3000, 0),
+    ' CalcSideEndArea (through CalcJusikuBalMenseki), a four-cornered group drawn as corners (1000, 0), (3000, 0),
     ' (3000, 1000), (1000, 1000), crossing the low-X quarter line x 2000 of 0..8000: its part is
     ' 1000 × 1000, 1 m² (doubled sum 2), × 0.4 = 0.4 -> 0.40.
     <Fact>
@@ -197,12 +197,12 @@ Public Class CalcRuleTests
                    CheckTests.Row(2, xy(i, 0), xy(i, 1), xy(i, 2), xy(i, 3), 1, 1)
                    mh.CadData(mh.LineCount, 5) = ma.ml.MarkText() : mh.CadData(mh.LineCount, 11) = 1
                Next
-               Invoke(f, "tci")
+               Invoke(f, "CalcJusikuBalMenseki")
                Assert.Equal(0.4, CDbl(mh.JusikuBalMenseki(1, 0)), 6)
            End Sub)
     End Sub
 
-    ' tch's free-shape attic blocks (tcl), a block 4000 × 1000.55 from the origin against the
+    ' CalcJusikuKoyaMenseki's free-shape attic blocks (CalcJusikuKoyaMensekiTA), a block 4000 × 1000.55 from the origin against the
     ' low-X quarter line x 2000 of 0..8000, height 2.1: the part is 2000 × 1000.55, about 2.001 m²
     ' (the crossings are cut to one decimal) -> 2.01. The top edge's crossing must be found.
     <Fact>
@@ -219,7 +219,7 @@ Public Class CalcRuleTests
                    CheckTests.Row(10, xy(i, 0), xy(i, 1), xy(i, 2), xy(i, 3), 1, 1)
                    mh.CadData(mh.LineCount, 11) = 1
                Next
-               Invoke(f, "tch")
+               Invoke(f, "CalcJusikuKoyaMenseki")
                Assert.Equal(2.01, CDbl(mh.JusikuKoyaMenseki(1, 0)), 6)
            End Sub)
     End Sub
@@ -306,7 +306,7 @@ Public Class CalcRuleTests
            End Sub)
     End Sub
 
-    ' tgh, the floor sections between openings: storey 1's grid lines 0, 910 and 5000; two
+    ' CreateYukaKukakuFromGrid, the floor sections between openings: storey 1's grid lines 0, 910 and 5000; two
     ' openings span 0-910 at 0 and 3640, so that span gets one section of 910 × 3640 = 3.3124 m²,
     ' kept to 0.01; the span 910-5000 holds no opening and gets none.
     <Fact>
@@ -322,7 +322,7 @@ Public Class CalcRuleTests
                Next
                CheckTests.Row(13, 0, 0, 0, 910, 1, 0)
                CheckTests.Row(13, 3640, 0, 3640, 910, 1, 0)
-               Invoke(f, "tgh")
+               Invoke(f, "CreateYukaKukakuFromGrid")
                Dim sections = Enumerable.Range(1, mh.LineCount).Where(Function(i) CInt(mh.CadData(i, 0)) = 14).ToList()
                Assert.Equal(4, sections.Count)
                Assert.Equal(3.31, CDbl(mh.CadData(sections(0), 10)), 6)

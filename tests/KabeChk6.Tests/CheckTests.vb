@@ -1,7 +1,7 @@
 Imports mh = ma.mh
 
 ' The check jobs on a one-storey 3640 × 3640 plan: one floor quad and four bearing walls of
-' factor 2, stored as the drawing (tdw) stores them.
+' factor 2, stored as the drawing (StoreDrawnFigure) stores them.
 Public Class CheckTests
     Public Sub New()
         Ui(AddressOf Reset)
@@ -34,7 +34,7 @@ Public Class CheckTests
         Next
         mh.Kaku4Count = 1
         Wall(0, 0, 3640, 0, 2) : Wall(0, 3640, 3640, 3640, 2) : Wall(0, 0, 0, 3640, 2) : Wall(3640, 0, 3640, 3640, 2)
-        mh.HozonCHK = True   ' as tdw leaves it after a drawing
+        mh.HozonCHK = True   ' as StoreDrawnFigure leaves it after a drawing
     End Sub
 
     Friend Shared Sub Row(kind As Integer, x1 As Double, y1 As Double, x2 As Double, y2 As Double, floor As Integer, c9 As Object)
@@ -46,14 +46,14 @@ Public Class CheckTests
         mh.CadData(mh.LineCount, 8) = floor : mh.CadData(mh.LineCount, 9) = c9
     End Sub
 
-    ' A bearing wall as tdw stores it: column 9 its factor, column 12 its direction.
+    ' A bearing wall as StoreDrawnFigure stores it: column 9 its factor, column 12 its direction.
     Friend Shared Sub Wall(x1 As Double, y1 As Double, x2 As Double, y2 As Double, factor As Double, Optional floor As Integer = 1)
         Row(4, x1, y1, x2, y2, floor, factor)
         mh.CadData(mh.LineCount, 6) = 2 : mh.CadData(mh.LineCount, 10) = 4
         mh.CadData(mh.LineCount, 12) = If(y1 = y2, 1, 2)
     End Sub
 
-    ' Axes at the plan's edges, as thr stores them, marked as bearing-wall lines of storey 1.
+    ' Axes at the plan's edges, as AddToorisinAtClick stores them, marked as bearing-wall lines of storey 1.
     Friend Shared Sub Axes()
         mh.SinCount = 0 : mh.XSinCount = 0 : mh.YSinCount = 0
         For Each v In {0.0, 3640.0}
@@ -87,10 +87,10 @@ Public Class CheckTests
                ' ToolStrip概要_Click dispatches on CallByName(sender, ml.kff) (hidden): Case 19 is run step by step.
                mh.stuvwxy = mh.HozonCHK : mh.stuuwxy = mh.HozonCHK : mh.stuvvxy = mh.HozonCHK
                mh.stuvxxy = mh.HozonCHK : mh.sttvwxy = mh.HozonCHK : mh.stuwwxy = mh.HozonCHK
-               For Each s In {"tcx", "tld", "tnt"} : Invoke(f, s) : Next
+               For Each s In {"RecalcJunKabeBairitu", "tld", "CheckAfAndRoofInputs"} : Invoke(f, s) : Next
                mh.Kaisu11 += 1
-               ' tpa stops at its late-bound Math call, whose member name is hidden (ml.Ґ): it is left out.
-               For Each s In {"tlm", "tcp", "tll", "toy", "tgj", "tpb", "tci", "tcj", "tch", "tcn", "tmn", "tmo", "tmp", "tdr", "tdq"}
+               ' CalcJuntaiKabeRyo stops at its late-bound Math call, whose member name is hidden (ml.Ґ): it is left out.
+               For Each s In {"CheckDrawingExtents", "tcp", "CompactDrawingTables", "CalcYukaMensekiPerStorey", "RecalcSinseiMenseki", "CalcTairyokuKabeRyo", "CalcJusikuBalMenseki", "AddJusikuBalKaku3Menseki", "CalcJusikuKoyaMenseki", "RebuildJusokuMenseki", "CheckSujikai900MimanX", "CheckSujikai900MimanY", "CheckSujikai900MimanN", "CalcTyokaKabeRitu", "CalcTyokaHasiraRitu"}
                    Invoke(f, s)
                Next
                Dim k = KabeChk6.My.MyProject.Forms.keisan_kekka
@@ -121,7 +121,7 @@ Public Class CheckTests
                mh.体験版Chk = True
                Try
                    ' The button refuses an unsaved plan: it is saved through 上書き保存, which clears HozonCHK.
-                   mh.DATADRIVE = IO.Path.GetTempPath() : mh.FileName = "KabeChk6Joint.dat" : SetField(f, "iqk", 1)
+                   mh.DATADRIVE = IO.Path.GetTempPath() : mh.FileName = "KabeChk6Joint.dat" : SetField(f, "SaveFolderKind", 1)
                    f.上書き保存ToolStripMenuItem.PerformClick()
                    Assert.False(mh.HozonCHK)
                    ' The button takes only the file names ml.npf … (hidden; the stand-in's "" can't be saved under).
@@ -156,10 +156,10 @@ Public Class CheckTests
                ' ToolStrip概要_Click dispatches on CallByName(sender, ml.kff) (hidden): Case 19 is run step by step.
                mh.stuvwxy = mh.HozonCHK : mh.stuuwxy = mh.HozonCHK : mh.stuvvxy = mh.HozonCHK
                mh.stuvxxy = mh.HozonCHK : mh.sttvwxy = mh.HozonCHK : mh.stuwwxy = mh.HozonCHK
-               Invoke(f, "tcx")
+               Invoke(f, "RecalcJunKabeBairitu")
                mh.Kaisu21 += 1
                mh.TairyokuKabekaisu = mh.Kaisu
-               Invoke(f, "tok") : Invoke(f, "tpc")
+               Invoke(f, "CheckToorisinCovered") : Invoke(f, "CalcSeinoHituyoKabeRyo")
                Dim k = KabeChk6.My.MyProject.Forms.SetugoKekka
                k.Show()
                Assert.True(k.Visible)

@@ -70,7 +70,7 @@ Public Class DrawingTests
     ' The colour of the board's pixel at the drawing point (x, y).
     Private Shared Function BoardColour(f As KabeChk6.maincad, x As Single, y As Single) As Integer
         Dim p = {New PointF(x, y)}
-        CType(GetField(f, "iny"), Graphics).Transform.TransformPoints(p)
+        CType(GetField(f, "CanvasGraphics"), Graphics).Transform.TransformPoints(p)
         Return CType(f.main_bord.Image, Bitmap).GetPixel(CInt(p(0).X), CInt(p(0).Y)).ToArgb()
     End Function
 
@@ -184,7 +184,7 @@ Public Class DrawingTests
            End Sub)
     End Sub
 
-    ' thw (column-load areas filled by type): a group of neither type 1 nor 2 after a type 1 group
+    ' DrawKobetuHasiraHutanAreas (column-load areas filled by type): a group of neither type 1 nor 2 after a type 1 group
     ' gets the light cyan default, not the type 1 green.
     <Fact>
     Public Sub ColumnLoadGroupOfNoTypeAfterAType1GroupGetsTheDefaultFill()
@@ -192,15 +192,15 @@ Public Class DrawingTests
                Dim f = Floor1()
                ColumnLoadSquares(1, 0)
                mh.柱負担面積作図Chk = False
-               Invoke(f, "thw")
+               Invoke(f, "DrawKobetuHasiraHutanAreas")
                Dim fill = BoardColour(f, 4000, 1000)
                mh.HasiraHutanCount = 0 : mh.KobetuHasiraHutanCount = 0
                Assert.Equal(Color.FromArgb(245, 255, 255).ToArgb(), fill)
            End Sub)
     End Sub
 
-    ' Above a scale factor of 10 the label font size of the column-load areas (tol, thw) and the
-    ' picked floor area (thv) works out at 0: the areas are still drawn.
+    ' Above a scale factor of 10 the label font size of the column-load areas (DrawHasiraHutanAreaOnMainBord, DrawKobetuHasiraHutanAreas) and the
+    ' picked floor area (DrawSelectedTakakuYuka) works out at 0: the areas are still drawn.
     <Fact>
     Public Sub AreasAreDrawnAtAScaleAboveTen()
         Ui(Sub()
@@ -213,18 +213,18 @@ Public Class DrawingTests
                mh.TakakuYukaCount = 1 : mh.SentakuTakakuYukaCount = 1 : mh.WorkStyle = 6
                mh.scaleFactor = 11
                Try
-                   Invoke(f, "tol")
+                   Invoke(f, "DrawHasiraHutanAreaOnMainBord")
                    Assert.Equal(Color.FromArgb(255, 204, 255).ToArgb(), BoardColour(f, 1000, 1000))
-                   Invoke(f, "thw")
-                   Invoke(f, "thv")
+                   Invoke(f, "DrawKobetuHasiraHutanAreas")
+                   Invoke(f, "DrawSelectedTakakuYuka")
                Finally
                    mh.scaleFactor = scale : mh.HasiraHutanCount = 0 : mh.KobetuHasiraHutanCount = 0
                End Try
            End Sub)
     End Sub
 
-    ' The imported DXF back data, drawn on its own floor (tnz) and from the floor above with 下階
-    ' (toa): a text row, whose column 6 holds its label, of height 1, zoomed out to 0.08.
+    ' The imported DXF back data, drawn on its own floor (DrawDxfCurrentFloor) and from the floor above with 下階
+    ' (DrawDxfChosenFloor): a text row, whose column 6 holds its label, of height 1, zoomed out to 0.08.
     <Fact>
     Public Sub DxfTextRowIsDrawnOnItsFloorAndFromTheFloorAbove()
         Ui(Sub()
@@ -234,11 +234,11 @@ Public Class DrawingTests
                mh.DxfData1(1, 0) = 3 : mh.DxfData1(1, 1) = 0 : mh.DxfData1(1, 2) = 0 : mh.DxfData1(1, 3) = 1 : mh.DxfData1(1, 6) = "A"
                mh.scaleFactor = 0.08
                Try
-                   Invoke(f, "tnz")
+                   Invoke(f, "DrawDxfCurrentFloor")
                    mh.Kaisu = 2
                    ' The radios' handler reads their case through a hidden property name.
                    Try : f.RadioButton下階.Checked = True : Catch ex As MissingMemberException : End Try
-                   Invoke(f, "toa")
+                   Invoke(f, "DrawDxfChosenFloor")
                Finally
                    mh.DxfData1count = 0 : mh.scaleFactor = scale : mh.Kaisu = 1
                    Try : f.RadioButton当階.Checked = True : Catch ex As MissingMemberException : End Try
@@ -261,11 +261,11 @@ Public Class DrawingTests
                                 waku.Checked = w : jiku.Checked = j
                                 f.Radio枠組壁工法 = waku : f.Radio軸組工法 = jiku
                             End Sub
-               Dim board = GetField(f, "iny")
+               Dim board = GetField(f, "CanvasGraphics")
                Using bmp As New Bitmap(400, 200), g = Graphics.FromImage(bmp)
-                   method(True, False) : SetField(f, "iny", g)
-                   Invoke(f, "too")
-                   method(False, wasJiku) : SetField(f, "iny", board)
+                   method(True, False) : SetField(f, "CanvasGraphics", g)
+                   Invoke(f, "DrawTyokkaSupportCheck")
+                   method(False, wasJiku) : SetField(f, "CanvasGraphics", board)
                    ' The outline's top side runs along y = 25, from y = 5 to 45.
                    Assert.Equal(Color.Red.ToArgb(), bmp.GetPixel(200, 40).ToArgb())
                End Using
@@ -402,7 +402,7 @@ Public Class DrawingTests
                mh.SankakuData(1, 1) = 0 : mh.SankakuData(1, 2) = 0 : mh.SankakuData(2, 1) = 1000 : mh.SankakuData(2, 2) = 0
                f.Text属性移動Ｘ.Text = "1000" : f.Text属性移動Ｙ.Text = "0"
                f.Text属性移動座標Ｘ.Text = "" : f.Text属性移動座標Ｙ.Text = ""
-               Invoke(f, "tml")
+               Invoke(f, "MoveByTypedOffset")
                Assert.Equal({1000.0, 2000.0, 2000.0, 2000.0}, {CDbl(mh.CadData(1, 1)), CDbl(mh.CadData(1, 3)), CDbl(mh.CadData(2, 1)), CDbl(mh.CadData(2, 3))})
            End Sub)
     End Sub
@@ -446,7 +446,7 @@ Public Class DrawingTests
            End Sub)
     End Sub
 
-    ' tiy, a polygonal floor picked by a click level with a corner where the outline keeps rising:
+    ' PickClosedShapeByRay, a polygonal floor picked by a click level with a corner where the outline keeps rising:
     ' the ray crosses there once, so the click at (1000, 1000) is inside (the next edge going up
     ' right, then up left).
     <Fact>
@@ -458,33 +458,33 @@ Public Class DrawingTests
                For Each p In {({0, 0}), ({2000, 0}), ({3000, 1000}), ({3500, 2000}), ({0, 2000})}
                    CheckTests.Row(500, p(0), p(1), 0, 0, 1, 1)
                Next
-               SetField(f, "imq", 1000.0) : SetField(f, "imr", 1000.0)
-               Invoke(f, "tiy")
+               SetField(f, "ClickX", 1000.0) : SetField(f, "ClickY", 1000.0)
+               Invoke(f, "PickClosedShapeByRay")
                Assert.Equal(1, CInt(mh.SentakuTakakuYukaCount))
                mh.CadData(4, 1) = 2500 : mh.SentakuTakakuYukaCount = 0
-               Invoke(f, "tiy")
+               Invoke(f, "PickClosedShapeByRay")
                Assert.Equal(1, CInt(mh.SentakuTakakuYukaCount))
            End Sub)
     End Sub
 
-    ' tdk: a rectangle whose centre lies in a triangle floor, on the height of the triangle's
+    ' CheckYukaJuhukuInSankaku: a rectangle whose centre lies in a triangle floor, on the height of the triangle's
     ' middle vertex (1000, 500), overlaps it, whichever way the edge after that vertex runs.
     <Fact>
     Public Sub RectangleInATriangleOnItsMiddleVertexHeightOverlaps()
         Ui(Sub()
                Dim f = Floor1()
                mh.WorkStyle = 3 : mh.Kaku3Count = 1
-               SetField(f, "ijx", 0) : SetField(f, "iov", 1)
+               SetField(f, "ijx", 0) : SetField(f, "YukaJuhukuMargin", 1)
                For Each c In {New Double() {3000, 2000, 900}, New Double() {500, 1000, 600}}
                    mh.LineCount = 0
                    CheckTests.Row(5, 0, 0, 1000, 500, 1, 1)
                    CheckTests.Row(5, 1000, 500, c(0), c(1), 1, 1)
                    CheckTests.Row(5, c(0), c(1), 0, 0, 1, 1)
-                   SetField(f, "ijv", c(2)) : SetField(f, "ijw", 500.0)
+                   SetField(f, "YukaJuhukuTestX", c(2)) : SetField(f, "YukaJuhukuTestY", 500.0)
                    SetField(f, "ijn", c(2) - 10) : SetField(f, "ijp", c(2) + 10)
                    SetField(f, "ijr", 490.0) : SetField(f, "ijt", 510.0)
                    mh.YukaJuhukuUMU = False
-                   Invoke(f, "tdk")
+                   Invoke(f, "CheckYukaJuhukuInSankaku")
                    Assert.True(mh.YukaJuhukuUMU)
                Next
            End Sub)
@@ -506,7 +506,7 @@ Public Class DrawingTests
            End Sub)
     End Sub
 
-    ' tiu: a click inside a triangle at the height of its middle corner picks the triangle.
+    ' PickKaku3Triangle: a click inside a triangle at the height of its middle corner picks the triangle.
     <Fact>
     Public Sub TrianglePickedAtItsMiddleCornerHeight()
         Ui(Sub()
@@ -515,8 +515,8 @@ Public Class DrawingTests
                ' Stored with the current room name and floor attributes, which a pick reads back.
                For i = 1 To 3 : mh.CadData(i, 5) = mh.Situmei : mh.CadData(i, 14) = mh.SitumeiHyoji : mh.CadData(i, 15) = mh.YukaZokuSei : Next
                mh.Kaku3Count = 1 : mh.WorkSentakuSyile = 0 : mh.WorkStyle = 6
-               SetField(f, "imq", 65.0) : SetField(f, "imr", 50.0)
-               Invoke(f, "tiu")
+               SetField(f, "ClickX", 65.0) : SetField(f, "ClickY", 50.0)
+               Invoke(f, "PickKaku3Triangle")
                Assert.Equal(1, mh.SentakuKaku3Count)
            End Sub)
     End Sub
@@ -551,7 +551,7 @@ Public Class DrawingTests
            End Sub)
     End Sub
 
-    ' thf with no line drawn: the area points are still searched and the click snaps to one.
+    ' SnapToNearestEndPoint with no line drawn: the area points are still searched and the click snaps to one.
     <Fact>
     Public Sub SnapWithoutLinesFindsAnAreaPoint()
         Ui(Sub()
@@ -561,15 +561,15 @@ Public Class DrawingTests
                mh.MensekiCount = 1 : mh.MensekiData(0, 0) = 1 : mh.MensekiData(0, 1) = 100 : mh.MensekiData(0, 2) = 200
                f.一般表示ToolStripMenuItem.Checked = True
                f.バックデータ表示ToolStripMenuItem.Checked = False : f.一般バックデータ表示ToolStripMenuItem.Checked = False
-               SetField(f, "imq", 103.0) : SetField(f, "imr", 198.0)
-               Invoke(f, "thf")
+               SetField(f, "ClickX", 103.0) : SetField(f, "ClickY", 198.0)
+               Invoke(f, "SnapToNearestEndPoint")
                mh.MensekiCount = 0 : mh.Gosa = gosa
-               Assert.Equal(100.0, CDbl(GetField(f, "imq")))
-               Assert.Equal(200.0, CDbl(GetField(f, "imr")))
+               Assert.Equal(100.0, CDbl(GetField(f, "ClickX")))
+               Assert.Equal(200.0, CDbl(GetField(f, "ClickY")))
            End Sub)
     End Sub
 
-    ' tin (floor stiffness, floor 1): a storey-2 floor edge and a polygon-floor edge stored after
+    ' AddCadDataCrossPoints (floor stiffness, floor 1): a storey-2 floor edge and a polygon-floor edge stored after
     ' it cross once.
     <Fact>
     Public Sub PolygonFloorEdgeCrossesAnEarlierFloorEdge()
@@ -577,8 +577,8 @@ Public Class DrawingTests
                Dim f = Floor1()
                CheckTests.Row(2, 0, 0, 100, 100, 2, 1) : CheckTests.Row(500, 0, 100, 100, 0, 2, 1)
                SetField(f, "ina", 0)
-               Invoke(f, "tin")
-               Assert.Equal(1, CInt(GetField(f, "imu")))
+               Invoke(f, "AddCadDataCrossPoints")
+               Assert.Equal(1, CInt(GetField(f, "CrossPointCount")))
            End Sub)
     End Sub
 
@@ -599,7 +599,7 @@ Public Class DrawingTests
                TwoClicks(f, 100, 100, 300, 100)
                Assert.Equal(1, mh.LineCount)
                mh.Kaiko = 1
-               ' The row is stored, then tpa's late-bound Math call, whose member name is hidden, throws.
+               ' The row is stored, then CalcJuntaiKabeRyo's late-bound Math call, whose member name is hidden, throws.
                Assert.ThrowsAny(Of Exception)(Sub() TwoClicks(f, 100, 100, 300, 100))
                Assert.Equal(2, mh.LineCount)
                Assert.Equal(41, CInt(mh.CadData(2, 0)))

@@ -21,7 +21,7 @@ Public Class FileJobTests
         mh.DXF_HyojiChk = False
         mh.JikuHyoji = 0
         ' Numbers FileNew reads from the settings (storey heights, combined wall codes), as a settings
-        ' file holds them: with the stand-ins, the file's name and tga's defaults are hidden values.
+        ' file holds them: with the stand-DragInProgress, the file's name and SetDefaultKankyoSettei's defaults are hidden values.
         mh.KankyoSettei(310) = "2900" : mh.KankyoSettei(311) = "2900" : mh.KankyoSettei(312) = "2900"
         mh.KankyoSettei(340) = "13" : mh.KankyoSettei(342) = "24"
         ' Under Mono, TabPages.Clear (mh.mj.ChangeTabPageVisible) throws while the focus is inside a page.
@@ -86,12 +86,12 @@ Public Class FileJobTests
         Return p
     End Function
 
-    ' Opens a project as 開く does after its dialog: the loader reads iqh (ファイル読込's extension
-    ' test compares with a hidden value, so the test hands the file to tgx itself).
+    ' Opens a project as 開く does after its dialog: the loader reads LoadFileNameOverride (ファイル読込's extension
+    ' test compares with a hidden value, so the test hands the file to LoadProjectFile itself).
     Friend Shared Sub OpenProject(f As KabeChk6.maincad, file As String)
         mh.FileChk = 1
-        SetField(f, "iqh", file)
-        Invoke(f, "tgx")
+        SetField(f, "LoadFileNameOverride", file)
+        Invoke(f, "LoadProjectFile")
     End Sub
 
     <Fact>
@@ -118,7 +118,7 @@ Public Class FileJobTests
                DrawPlan(f)
                mh.DATADRIVE = Folder
                mh.FileName = Path.GetFileName(file)
-               SetField(f, "iqk", 1)
+               SetField(f, "SaveFolderKind", 1)
                f.上書き保存ToolStripMenuItem.PerformClick()
                Assert.True(IO.File.Exists(file))
                Fresh()
@@ -179,7 +179,7 @@ Public Class FileJobTests
                ' DXFファイル読込 splits the chosen path on ml.npe, a hidden value ("" refuses every path):
                ' the reader it then calls gets the dialog's file here.
                f.OpenFileDialog1.FileName = file
-               Invoke(f, "thi")
+               Invoke(f, "ReadDxfFile")
                Assert.Equal(1, CInt(mh.DxfData1count))
                Assert.Equal(1, CInt(mh.DxfData1(1, 0)))
                Assert.Equal(1000, CInt(mh.DxfData1(1, 3) - mh.DxfData1(1, 1)))
@@ -195,12 +195,12 @@ Public Class FileJobTests
                mh.JikuHyoji = 1 : mh.DxfDataXcount = 0
                ' The line widths by colour, as the settings (slots 70-75) give them.
                For i = 0 To 6 : mh.DxfLineHaba(i) = 0 : Next
-               Invoke(f, "tcs")
+               Invoke(f, "RedrawRitumenView")
                Array.Clear(mh.DxfDataX, 0, mh.DxfDataX.Length)
                mh.DxfDataX(1, 0) = 1 : mh.DxfDataX(1, 3) = 1000
                mh.DxfDataX(2, 0) = 3 : mh.DxfDataX(2, 5) = 1 : mh.DxfDataX(2, 6) = "X1"
                mh.DxfDataXcount = 2
-               Invoke(f, "tdi")
+               Invoke(f, "DrawRitumenDxfData")
            End Sub)
     End Sub
 
@@ -213,19 +213,19 @@ Public Class FileJobTests
                Dim keep = mh.KihonFolder
                Try
                    mh.KihonFolder = NewPath("kankyo")
-                   ' A settings file holds a number in every slot the dialog reads; tga's defaults are hidden values ("").
+                   ' A settings file holds a number in every slot the dialog reads; SetDefaultKankyoSettei's defaults are hidden values ("").
                    For i = 0 To mh.KankyoSettei.Length - 1
                        If String.IsNullOrEmpty(mh.KankyoSettei(i)) Then mh.KankyoSettei(i) = "0"
                    Next
                    Dim size = f.Size
-                   Invoke(f, "tgb")
+                   Invoke(f, "ApplyKankyoSettei")
                    f.Size = size
                    f.環境設定ToolStripMenuItem.PerformClick()
                    ' Its Load stops where a method radio's handler dispatches on CallByName(sender, ml.kff), a hidden value.
                    Dim stopped = Harness.TakeWindowFailure()
                    If stopped IsNot Nothing Then Assert.IsType(Of MissingMemberException)(stopped)
                    Dim k = KabeChk6.My.MyProject.Forms.kankyo
-                   ' The dialog shows tga's hidden defaults (""): the grid size it converts is typed in.
+                   ' The dialog shows SetDefaultKankyoSettei's hidden defaults (""): the grid size it converts is typed in.
                    k.Textグリッド寸法.Text = "910"
                    k.Text仕様１金物１.Text = "HD-1"
                    Harness.Answer = Yes

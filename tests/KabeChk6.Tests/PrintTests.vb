@@ -34,7 +34,7 @@ Public Class PrintTests
         f.Text工事名称.Text = "試験邸"
         Dim file = Path.Combine(Folder, "two.dat")
         mh.DATADRIVE = Folder : mh.FileName = "two.dat"
-        SetField(f, "iqk", 1)
+        SetField(f, "SaveFolderKind", 1)
         f.上書き保存ToolStripMenuItem.PerformClick()
         ' The print gate takes only the file names ml.npf … (hidden; the stand-in's "" can't be saved under).
         mh.FileName = ma.ml.npf()

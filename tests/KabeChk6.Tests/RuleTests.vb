@@ -8,8 +8,8 @@ Partial Public Class RuleTests
 
     ' Loaders and locks of the open paths.
 
-    ' A project file whose tag is not ml.ooi: tgx refuses it and starts a new project. (tgy checks
-    ' the tag too, but with the stand-ins it reads no file at all: its ml.nko-joined fields fail
+    ' A project file whose tag is not ml.ooi: LoadProjectFile refuses it and starts a new project. (tgy checks
+    ' the tag too, but with the stand-DragInProgress it reads no file at all: its ml.nko-joined fields fail
     ' for want of a hidden value. tha checks no tag.)
     <Fact>
     Public Sub LoaderRefusesAFileWithAWrongTag()
@@ -36,8 +36,8 @@ Partial Public Class RuleTests
                FilePut(n, wXY)
                FileClose(n)
                mh.FileChk = 1
-               SetField(f, "iqh", file)
-               Invoke(f, "tgx")
+               SetField(f, "LoadFileNameOverride", file)
+               Invoke(f, "LoadProjectFile")
                Assert.Equal(0, CInt(mh.LineCount))
                Assert.Equal(0, CInt(mh.CadData(1, 0)))
            End Sub)

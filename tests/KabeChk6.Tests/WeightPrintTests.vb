@@ -4,14 +4,14 @@ Imports ma
 Public Class WeightPrintTests
 
     ' Shows the tab pages that hold c, so that its PerformClick reaches the handler: a page the
-    ' program hid is shown again as the program shows pages (iiy.ChangeTabPageVisible).
+    ' program hid is shown again as the program shows pages (MainTabPageSwitcher.ChangeTabPageVisible).
     Private Shared Sub Reveal(c As Control)
         Dim p = c.Parent
         While p IsNot Nothing
             If TypeOf p Is TabPage Then
                 If p.Parent Is Nothing Then
                     Dim f = MainWindow()
-                    Dim iiy = GetField(f, "iiy")
+                    Dim iiy = GetField(f, "MainTabPageSwitcher")
                     Dim pages = CType(GetField(iiy, "pageStates"), Array)
                     For i = 0 To pages.Length - 1
                         If GetField(pages.GetValue(i), "TabPage") Is p Then f.ActiveControl = f.TabControl1 : Invoke(iiy, "ChangeTabPageVisible", i, True)
@@ -31,7 +31,7 @@ Public Class WeightPrintTests
         ' The window as the program leaves it after start (its FileNew stops early, see Printable);
         ' each test sets the inputs it reads.
         Dim f = MainWindow()
-        ' No plan extents left by another test: ter reaches its hidden Math call (ml.Ґ) for a storey with extents.
+        ' No plan extents left by another test: CalcKaniMitukeMenseki reaches its hidden Math call (ml.Ґ) for a storey with extents.
         For Each w In {mh.MaxWidthX1, mh.MaxWidthX2, mh.MaxWidthY1, mh.MaxWidthY2} : Array.Clear(w, 0, w.Length) : Next
         Harness.Answer = DialogResult.OK
         Return f
@@ -78,7 +78,7 @@ Public Class WeightPrintTests
            End Sub)
     End Sub
 
-    ' Column load (mode 20), single-line delete (tlr): only split lines of the kind chosen with
+    ' Column load (mode 20), single-line delete (DeleteBunkatuLine): only split lines of the kind chosen with
     ' Radio柱負担分割1/2 are picked, also after a click made with the other kind.
     <Fact>
     Public Sub SplitLineDeletePicksOnlyTheChosenKind()
@@ -92,12 +92,12 @@ Public Class WeightPrintTests
                    mh.BunkatuData(r, 4) = r * 15 : mh.BunkatuData(r, 7) = r + 1
                Next
                ' A kind-1 click far from both lines deletes nothing.
-               mh.HasiraHutanChk = 1 : SetField(f, "imq", 500.0) : SetField(f, "imr", 500.0)
-               Invoke(f, "tlr")
+               mh.HasiraHutanChk = 1 : SetField(f, "ClickX", 500.0) : SetField(f, "ClickY", 500.0)
+               Invoke(f, "DeleteBunkatuLine")
                Assert.Equal(2, mh.BunkatuCount)
                ' A kind-2 click at y = 5 deletes the kind-2 line, though the kind-1 line is nearer.
-               mh.HasiraHutanChk = 2 : SetField(f, "imr", 5.0)
-               Invoke(f, "tlr")
+               mh.HasiraHutanChk = 2 : SetField(f, "ClickY", 5.0)
+               Invoke(f, "DeleteBunkatuLine")
                Assert.Equal(1, mh.BunkatuCount)
                Assert.Equal(1, CInt(mh.BunkatuData(0, 7)))
            End Sub)
