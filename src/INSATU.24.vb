@@ -2,9 +2,9 @@ Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 
     Private bpn As Integer
-    Private bpu As Integer
+    Private PrintableOffsetX As Integer
 
-    Private bto As Object
+    Private YousiBairitu As Object
 
     ''' <summary>
     ''' Draws the page title and the wall-ratio table. All coordinates are in millimetres, offset
@@ -68,19 +68,19 @@ Partial Public Class insatu
         DBpen.Width = 0.2
 
         '１階北の外壁コメント
-        If bto = 1 Then
+        If YousiBairitu = 1 Then
             If mh.DanperUMUchk = False Then
-                ' Up to bpu = 5 the table shifts left 1 mm per unit of bpu. Above 5 it stays at
-                ' the bpu = 5 spot (60 - 5 = 55). The other two branches follow the same rule.
-                If bpu <= 5 Then st = 60 - bpu Else st = 55
+                ' Up to PrintableOffsetX = 5 the table shifts left 1 mm per unit of PrintableOffsetX. Above 5 it stays at
+                ' the PrintableOffsetX = 5 spot (60 - 5 = 55). The other two branches follow the same rule.
+                If PrintableOffsetX <= 5 Then st = 60 - PrintableOffsetX Else st = 55
                 ' s2 is the top of the table. The first rule is 6 mm below it.
                 s2 = mh.PTop + 195
             Else
-                If bpu <= 5 Then st = 22 - bpu Else st = 17
+                If PrintableOffsetX <= 5 Then st = 22 - PrintableOffsetX Else st = 17
                 s2 = mh.PTop + 195
             End If
         Else
-            If bpu <= 5 Then st = 305 - bpu Else st = 300
+            If PrintableOffsetX <= 5 Then st = 305 - PrintableOffsetX Else st = 300
             s2 = mh.PTop + 30
         End If
 

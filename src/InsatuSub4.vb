@@ -5,7 +5,7 @@ Partial Public Class insatu
 
     ''' <summary>
     ''' Draws the whole summary page onto aa in one pass, top to bottom. The vertical position is
-    ''' carried in bqx, box tops in bqy and bqz, and each cell's text in btv.
+    ''' carried in bqx, box tops in bqy and ColumnLineTopY, and each cell's text in btv.
     ''' </summary>
     Private Sub 準耐力壁等計算描画1(ByVal aa As Graphics)
         Dim DVal, wariaiHyoji As Single
@@ -70,9 +70,9 @@ Partial Public Class insatu
 
         bqx = bqx + 3
 
-        ' bqz marks the top of the column area under the section title, so the inner dividers
+        ' ColumnLineTopY marks the top of the column area under the section title, so the inner dividers
         ' start below the title instead of crossing it.
-        bqz = bqx
+        ColumnLineTopY = bqx
 
         'ラインの描画
         aa.DrawLine(pen, ma.mh.PLeft, bqx, ma.mh.PLeft + 180, bqx)
@@ -504,18 +504,18 @@ Partial Public Class insatu
 
         pen.Width = 0.1
 
-        ' Inner dividers run from bqz down to the bottom rule. Their positions are the column
+        ' Inner dividers run from ColumnLineTopY down to the bottom rule. Their positions are the column
         ' boundaries the heading centres were derived from.
-        aa.DrawLine(pen, ma.mh.PLeft + 12.5, bqz, ma.mh.PLeft + 12.5, bqx)
-        aa.DrawLine(pen, ma.mh.PLeft + 25, bqz, ma.mh.PLeft + 25, bqx)
-        aa.DrawLine(pen, ma.mh.PLeft + 45, bqz, ma.mh.PLeft + 45, bqx)
-        aa.DrawLine(pen, ma.mh.PLeft + 65, bqz, ma.mh.PLeft + 65, bqx)
+        aa.DrawLine(pen, ma.mh.PLeft + 12.5, ColumnLineTopY, ma.mh.PLeft + 12.5, bqx)
+        aa.DrawLine(pen, ma.mh.PLeft + 25, ColumnLineTopY, ma.mh.PLeft + 25, bqx)
+        aa.DrawLine(pen, ma.mh.PLeft + 45, ColumnLineTopY, ma.mh.PLeft + 45, bqx)
+        aa.DrawLine(pen, ma.mh.PLeft + 65, ColumnLineTopY, ma.mh.PLeft + 65, bqx)
 
-        aa.DrawLine(pen, ma.mh.PLeft + 90, bqz, ma.mh.PLeft + 90, bqx)
-        aa.DrawLine(pen, ma.mh.PLeft + 110, bqz, ma.mh.PLeft + 110, bqx)
+        aa.DrawLine(pen, ma.mh.PLeft + 90, ColumnLineTopY, ma.mh.PLeft + 90, bqx)
+        aa.DrawLine(pen, ma.mh.PLeft + 110, ColumnLineTopY, ma.mh.PLeft + 110, bqx)
 
-        aa.DrawLine(pen, ma.mh.PLeft + 130, bqz, ma.mh.PLeft + 130, bqx)
-        aa.DrawLine(pen, ma.mh.PLeft + 155, bqz, ma.mh.PLeft + 155, bqx)
+        aa.DrawLine(pen, ma.mh.PLeft + 130, ColumnLineTopY, ma.mh.PLeft + 130, bqx)
+        aa.DrawLine(pen, ma.mh.PLeft + 155, ColumnLineTopY, ma.mh.PLeft + 155, bqx)
 
         If ma.mh.KeisanHoho = 11 Then
             fnt = New Font(ma.ml.ntc, 7, FontStyle.Regular)
@@ -577,7 +577,7 @@ Partial Public Class insatu
         pen.Width = 0.3
 
         bqx = bqx + 3
-        bqz = bqx
+        ColumnLineTopY = bqx
         'ラインの描画
         aa.DrawLine(pen, ma.mh.PLeft, bqx, ma.mh.PLeft + 180, bqx)
         bqx = bqx + 3
@@ -1115,12 +1115,12 @@ Partial Public Class insatu
         aa.DrawLine(pen, ma.mh.PLeft + 180, bqy, ma.mh.PLeft + 180, bqx)
         pen.Width = 0.1
 
-        aa.DrawLine(pen, ma.mh.PLeft + 12.5, bqz, ma.mh.PLeft + 12.5, bqx)
-        aa.DrawLine(pen, ma.mh.PLeft + 25, bqz, ma.mh.PLeft + 25, bqx)
-        aa.DrawLine(pen, ma.mh.PLeft + 55, bqz, ma.mh.PLeft + 55, bqx)
-        aa.DrawLine(pen, ma.mh.PLeft + 85, bqz, ma.mh.PLeft + 85, bqx)
-        aa.DrawLine(pen, ma.mh.PLeft + 117.5, bqz, ma.mh.PLeft + 117.5, bqx)
-        aa.DrawLine(pen, ma.mh.PLeft + 147.5, bqz, ma.mh.PLeft + 147.5, bqx)
+        aa.DrawLine(pen, ma.mh.PLeft + 12.5, ColumnLineTopY, ma.mh.PLeft + 12.5, bqx)
+        aa.DrawLine(pen, ma.mh.PLeft + 25, ColumnLineTopY, ma.mh.PLeft + 25, bqx)
+        aa.DrawLine(pen, ma.mh.PLeft + 55, ColumnLineTopY, ma.mh.PLeft + 55, bqx)
+        aa.DrawLine(pen, ma.mh.PLeft + 85, ColumnLineTopY, ma.mh.PLeft + 85, bqx)
+        aa.DrawLine(pen, ma.mh.PLeft + 117.5, ColumnLineTopY, ma.mh.PLeft + 117.5, bqx)
+        aa.DrawLine(pen, ma.mh.PLeft + 147.5, ColumnLineTopY, ma.mh.PLeft + 147.5, bqx)
 
         ' With neither box checked, both the eccentricity table and the ratio table are skipped,
         ' and printing continues at 28.
@@ -1144,7 +1144,7 @@ Partial Public Class insatu
             pen.Width = 0.3
 
             bqx = bqx + 3
-            bqz = bqx
+            ColumnLineTopY = bqx
             'ラインの描画
             aa.DrawLine(pen, ma.mh.PLeft, bqx, ma.mh.PLeft + 180, bqx)
             bqx = bqx + 3
@@ -1199,9 +1199,9 @@ Partial Public Class insatu
                 y = bqx - sa.Height / 2
                 aa.DrawString(btv, fnt, Brushes.Black, x, y)
 
-                ' The X row reads bov and the Y row reads bow, each at the same index as the row
+                ' The X row reads BalanceJusokuRituX and the Y row reads BalanceJusokuRituY, each at the same index as the row
                 ' label.
-                DVal = bov(2)
+                DVal = BalanceJusokuRituX(2)
                 btv = Format(DVal, ma.ml.kfa)
                 sa = aa.MeasureString(btv, fnt, 1000, StrFormat)
                 x = ma.mh.PLeft + 50 - sa.Width / 2
@@ -1244,7 +1244,7 @@ Partial Public Class insatu
                 y = bqx - sa.Height / 2
                 aa.DrawString(btv, fnt, Brushes.Black, x, y)
 
-                DVal = bow(2)
+                DVal = BalanceJusokuRituY(2)
                 btv = Format(DVal, ma.ml.kfa)
                 sa = aa.MeasureString(btv, fnt, 1000, StrFormat)
                 x = ma.mh.PLeft + 50 - sa.Width / 2
@@ -1293,7 +1293,7 @@ Partial Public Class insatu
             y = bqx - sa.Height / 2
             aa.DrawString(btv, fnt, Brushes.Black, x, y)
 
-            DVal = bov(1)
+            DVal = BalanceJusokuRituX(1)
             btv = Format(DVal, ma.ml.kfa)
             sa = aa.MeasureString(btv, fnt, 1000, StrFormat)
             x = ma.mh.PLeft + 50 - sa.Width / 2
@@ -1334,7 +1334,7 @@ Partial Public Class insatu
             y = bqx - sa.Height / 2
             aa.DrawString(btv, fnt, Brushes.Black, x, y)
 
-            DVal = bow(1)
+            DVal = BalanceJusokuRituY(1)
             btv = Format(DVal, ma.ml.kfa)
             sa = aa.MeasureString(btv, fnt, 1000, StrFormat)
             x = ma.mh.PLeft + 50 - sa.Width / 2
@@ -1372,11 +1372,11 @@ Partial Public Class insatu
             aa.DrawLine(pen, ma.mh.PLeft + 180, bqy, ma.mh.PLeft + 180, bqx)
 
             pen.Width = 0.1
-            aa.DrawLine(pen, ma.mh.PLeft + 12.5, bqz, ma.mh.PLeft + 12.5, bqx)
-            aa.DrawLine(pen, ma.mh.PLeft + 25, bqz, ma.mh.PLeft + 25, bqx)
+            aa.DrawLine(pen, ma.mh.PLeft + 12.5, ColumnLineTopY, ma.mh.PLeft + 12.5, bqx)
+            aa.DrawLine(pen, ma.mh.PLeft + 25, ColumnLineTopY, ma.mh.PLeft + 25, bqx)
 
-            aa.DrawLine(pen, ma.mh.PLeft + 75, bqz, ma.mh.PLeft + 75, bqx)
-            aa.DrawLine(pen, ma.mh.PLeft + 125, bqz, ma.mh.PLeft + 125, bqx)
+            aa.DrawLine(pen, ma.mh.PLeft + 75, ColumnLineTopY, ma.mh.PLeft + 75, bqx)
+            aa.DrawLine(pen, ma.mh.PLeft + 125, ColumnLineTopY, ma.mh.PLeft + 125, bqx)
 
             ' The eccentricity table was printed and the second box is unchecked, so the ratio
             ' table is skipped.
@@ -1404,7 +1404,7 @@ Partial Public Class insatu
         pen.Width = 0.3
 
         bqx = bqx + 3
-        bqz = bqx
+        ColumnLineTopY = bqx
         'ラインの描画
         aa.DrawLine(pen, ma.mh.PLeft, bqx, ma.mh.PLeft + 180, bqx)
         bqx = bqx + 3
@@ -1779,17 +1779,17 @@ Partial Public Class insatu
 
 
         pen.Width = 0.1
-        aa.DrawLine(pen, ma.mh.PLeft + 12.5, bqz, ma.mh.PLeft + 12.5, bqx)
-        aa.DrawLine(pen, ma.mh.PLeft + 25, bqz, ma.mh.PLeft + 25, bqx)
+        aa.DrawLine(pen, ma.mh.PLeft + 12.5, ColumnLineTopY, ma.mh.PLeft + 12.5, bqx)
+        aa.DrawLine(pen, ma.mh.PLeft + 25, ColumnLineTopY, ma.mh.PLeft + 25, bqx)
 
         ' Only three inner dividers are drawn here, so the text at 65 and 110 mm has no divider
         ' between them.
-        aa.DrawLine(pen, ma.mh.PLeft + 55, bqz, ma.mh.PLeft + 55, bqx)
+        aa.DrawLine(pen, ma.mh.PLeft + 55, ColumnLineTopY, ma.mh.PLeft + 55, bqx)
 28:
         ' Point 28 is reached from every path above. If Check性能準耐力壁割合 on the main form is checked,
-        ' or bul is False, the page ends here without the last two tables or the footnote.
+        ' or 準耐力壁有Flg is False, the page ends here without the last two tables or the footnote.
         If My.Forms.maincad.Check性能準耐力壁割合.Checked Then Return
-        If Not bul Then Return
+        If Not 準耐力壁有Flg Then Return
 
         V = 9
         fnt = New Font(ma.mh.InsatuFont, V, FontStyle.Regular)
@@ -1808,7 +1808,7 @@ Partial Public Class insatu
         aa.DrawString(btv, fnt, Brushes.Black, x, y)
 
         bqx = bqx + 3
-        bqz = bqx
+        ColumnLineTopY = bqx
         aa.DrawLine(pen, ma.mh.PLeft, bqx, ma.mh.PLeft + 180, bqx)
         bqx = bqx + 3
 
@@ -1971,8 +1971,8 @@ Partial Public Class insatu
         aa.DrawLine(pen, ma.mh.PLeft + 180, bqy, ma.mh.PLeft + 180, bqx)
         pen.Width = 0.1
         ' Dividers at 20 and 100 mm give one label column and two 80 mm direction columns.
-        aa.DrawLine(pen, ma.mh.PLeft + 20, bqz, ma.mh.PLeft + 20, bqx)
-        aa.DrawLine(pen, ma.mh.PLeft + 100, bqz, ma.mh.PLeft + 100, bqx)
+        aa.DrawLine(pen, ma.mh.PLeft + 20, ColumnLineTopY, ma.mh.PLeft + 20, bqx)
+        aa.DrawLine(pen, ma.mh.PLeft + 100, ColumnLineTopY, ma.mh.PLeft + 100, bqx)
 
         bqx = bqx + 4
         bqy = bqx
@@ -1988,7 +1988,7 @@ Partial Public Class insatu
         aa.DrawString(btv, fnt, Brushes.Black, x, y)
 
         bqx = bqx + 3
-        bqz = bqx
+        ColumnLineTopY = bqx
         aa.DrawLine(pen, ma.mh.PLeft, bqx, ma.mh.PLeft + 180, bqx)
         bqx = bqx + 3
 
@@ -2135,11 +2135,11 @@ Partial Public Class insatu
         aa.DrawLine(pen, ma.mh.PLeft, bqy, ma.mh.PLeft, bqx)
         aa.DrawLine(pen, ma.mh.PLeft + 180, bqy, ma.mh.PLeft + 180, bqx)
         pen.Width = 0.1
-        aa.DrawLine(pen, ma.mh.PLeft + 20, bqz, ma.mh.PLeft + 20, bqx)
+        aa.DrawLine(pen, ma.mh.PLeft + 20, ColumnLineTopY, ma.mh.PLeft + 20, bqx)
         ' Dividers at 20, 73 and 126 mm split the area after the label column into columns 53, 53
         ' and 54 mm wide, centred at 46.5, 99.5 and 153 mm.
-        aa.DrawLine(pen, ma.mh.PLeft + 73, bqz, ma.mh.PLeft + 73, bqx)
-        aa.DrawLine(pen, ma.mh.PLeft + 126, bqz, ma.mh.PLeft + 126, bqx)
+        aa.DrawLine(pen, ma.mh.PLeft + 73, ColumnLineTopY, ma.mh.PLeft + 73, bqx)
+        aa.DrawLine(pen, ma.mh.PLeft + 126, ColumnLineTopY, ma.mh.PLeft + 126, bqx)
 
         ' The footnote prints when any of the four Seino_JUNKabeRyo…15 values is nonzero, or when
         ' the index-1 count in bsq or the index-2 count kept in upperWallCount is nonzero.

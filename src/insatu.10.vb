@@ -2,8 +2,8 @@ Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 
     Private bpj As Integer
-    Private bpv As Integer
-    Private btg As Integer
+    Private PrintableOffsetY As Integer
+    Private RunningPageNo As Integer
 
     Private btw As String
     Private buh As String  '追加 12/19
@@ -24,15 +24,15 @@ Partial Public Class insatu
         ' Every coordinate below is in millimetres, because PageUnit is set here.
         aa.PageUnit = GraphicsUnit.Millimeter
 
-        ' An offset of 5 or less is taken off the margin, so bpu = 3 gives a left margin of 17 mm.
+        ' An offset of 5 or less is taken off the margin, so PrintableOffsetX = 3 gives a left margin of 17 mm.
         ' Larger values fall back to the fixed 15 mm.
-        If bpu <= 5 Then
-            mh.PLeft = 20 - bpu
+        If PrintableOffsetX <= 5 Then
+            mh.PLeft = 20 - PrintableOffsetX
         Else
             mh.PLeft = 15
         End If
-        If bpv <= 5 Then
-            mh.PTop = 16 - bpv
+        If PrintableOffsetY <= 5 Then
+            mh.PTop = 16 - PrintableOffsetY
         Else
             mh.PTop = 11
         End If
@@ -70,9 +70,9 @@ Partial Public Class insatu
 
         PX = mh.PLeft
 
-        ' When bto is 1.4, the header lines start 5 mm higher on the page than in the other
+        ' When YousiBairitu is 1.4, the header lines start 5 mm higher on the page than in the other
         ' layout. Each later line sits 3 mm below the one before.
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             PY = mh.PTop - 5
         Else
             PY = mh.PTop - 10
@@ -81,7 +81,7 @@ Partial Public Class insatu
 
         btv = mh.Komoku(0)
         PX = mh.PLeft
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             PY = mh.PTop - 2
         Else
             PY = mh.PTop - 7
@@ -92,7 +92,7 @@ Partial Public Class insatu
             If mh.Komoku(7) <> "" Then '現場
                 btv = ml.sne & mh.Komoku(7)
                 PX = mh.PLeft
-                If bto = 1.4 Then
+                If YousiBairitu = 1.4 Then
                     PY = mh.PTop + 1
                 Else
                     PY = mh.PTop - 4
@@ -103,13 +103,13 @@ Partial Public Class insatu
                 btv = ml.snf() & mh.Komoku(4)  '構造担当者
                 ' With no site line, the engineer line moves up into the site line's slot.
                 If mh.Komoku(7) <> "" Then
-                    If bto = 1.4 Then
+                    If YousiBairitu = 1.4 Then
                         PY = mh.PTop + 4
                     Else
                         PY = mh.PTop - 1
                     End If
                 Else
-                    If bto = 1.4 Then
+                    If YousiBairitu = 1.4 Then
                         PY = mh.PTop + 1
                     Else
                         PY = mh.PTop - 4
@@ -121,7 +121,7 @@ Partial Public Class insatu
         End If
 
         ab.Dispose()
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             ac = 72
             ab = New System.Drawing.Font(ml.Ό, ac, System.Drawing.FontStyle.Bold)
         Else
@@ -129,7 +129,7 @@ Partial Public Class insatu
             ab = New System.Drawing.Font(ml.Ό, ac, System.Drawing.FontStyle.Bold)
         End If
 
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             btw = ml.sng()
         Else
             btw = ml.nsq()
@@ -138,7 +138,7 @@ Partial Public Class insatu
         ' The text is measured once, and this size is reused for all five copies. They are centred
         ' at x 205 or 105, every 50 mm from PTop + 40 to PTop + 240.
         SiZ = aa.MeasureString(btw, ab, 5000, SF)
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             PX = 205 - SiZ.Width / 2
         Else
             PX = 105 - SiZ.Width / 2
@@ -146,7 +146,7 @@ Partial Public Class insatu
         PY = mh.PTop + 40 - (SiZ.Height / 2)
         aa.DrawString(btw, ab, Brushes.Gray, PX, PY)
 
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             PX = 205 - SiZ.Width / 2
         Else
             PX = 105 - SiZ.Width / 2
@@ -154,7 +154,7 @@ Partial Public Class insatu
         PY = mh.PTop + 90 - (SiZ.Height / 2)
         aa.DrawString(btw, ab, Brushes.Gray, PX, PY)
 
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             PX = 205 - SiZ.Width / 2
         Else
             PX = 105 - SiZ.Width / 2
@@ -162,7 +162,7 @@ Partial Public Class insatu
         PY = mh.PTop + 140 - (SiZ.Height / 2)
         aa.DrawString(btw, ab, Brushes.Gray, PX, PY)
 
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             PX = 205 - SiZ.Width / 2
         Else
             PX = 105 - SiZ.Width / 2
@@ -171,7 +171,7 @@ Partial Public Class insatu
         aa.DrawString(btw, ab, Brushes.Gray, PX, PY)
         buh = btw '12/19
 
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             PX = 205 - SiZ.Width / 2
         Else
             PX = 105 - SiZ.Width / 2
@@ -183,38 +183,38 @@ Partial Public Class insatu
         ab.Dispose()
         ab = New System.Drawing.Font(mh.InsatuFont, ac, System.Drawing.FontStyle.Regular)
         If Checkページ印刷.Checked = True Then
-            ' These branches can only move btg forward, to the first page number held in bth(1) or
-            ' bth(30) + 1.
-            If bpj = 31 And Check平面図.Checked = True And bth(1) > 0 And bth(1) > btg Then
-                btv = ml.nsy & bth(1)
-                btg = bth(1)
-            ElseIf bpj = 32 And Check金物一覧表.Checked = True And Check平面図金物.Checked = True And bth(30) + 1 > 0 And bth(30) + 1 > btg Then
-                btv = ml.nsy & (bth(30) + 1)
-                btg = bth(30) + 1
-            ElseIf bpj = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked = True And bth(30) + 1 > 0 And bth(30) + 1 > btg Then
-                btv = ml.nsy & (bth(30) + 1)
-                btg = bth(30) + 1
+            ' These branches can only move RunningPageNo forward, to the first page number held in SectionStartPage(1) or
+            ' SectionStartPage(30) + 1.
+            If bpj = 31 And Check平面図.Checked = True And SectionStartPage(1) > 0 And SectionStartPage(1) > RunningPageNo Then
+                btv = ml.nsy & SectionStartPage(1)
+                RunningPageNo = SectionStartPage(1)
+            ElseIf bpj = 32 And Check金物一覧表.Checked = True And Check平面図金物.Checked = True And SectionStartPage(30) + 1 > 0 And SectionStartPage(30) + 1 > RunningPageNo Then
+                btv = ml.nsy & (SectionStartPage(30) + 1)
+                RunningPageNo = SectionStartPage(30) + 1
+            ElseIf bpj = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked = True And SectionStartPage(30) + 1 > 0 And SectionStartPage(30) + 1 > RunningPageNo Then
+                btv = ml.nsy & (SectionStartPage(30) + 1)
+                RunningPageNo = SectionStartPage(30) + 1
             Else
                 ' With a cover page, the start number box is ignored.
                 If Check表紙.Checked = True Then
-                    btv = ml.nsy & CStr(btg)
+                    btv = ml.nsy & CStr(RunningPageNo)
                 Else
                     If Fix(Val(Text印刷開始番号.Text)) <= 0 Then
-                        btv = ml.nsy & CStr(btg)
+                        btv = ml.nsy & CStr(RunningPageNo)
                     Else
-                        ' For example, btg = 3 with a start number of 10 prints page 12.
-                        btv = ml.nsy & CStr(btg + Fix(Val(Text印刷開始番号.Text)) - 1)
+                        ' For example, RunningPageNo = 3 with a start number of 10 prints page 12.
+                        btv = ml.nsy & CStr(RunningPageNo + Fix(Val(Text印刷開始番号.Text)) - 1)
                     End If
                 End If
             End If
-            ' btg advances on every page, so the next page follows on from the one just printed.
-            btg = btg + 1
+            ' RunningPageNo advances on every page, so the next page follows on from the one just printed.
+            RunningPageNo = RunningPageNo + 1
             If Check頁印刷中央下.Checked = True Then
                 btv = btv & ml.nsz()
                 SiZ = aa.MeasureString(btv, ab, 1000, SF)
-                ' This test is on bto = 1, not 1.4 as above. Its else branch positions for the
+                ' This test is on YousiBairitu = 1, not 1.4 as above. Its else branch positions for the
                 ' wider page.
-                If bto = 1 Then
+                If YousiBairitu = 1 Then
                     PX = mh.PLeft + 90 - (SiZ.Width / 2)
                 Else
                     PX = mh.PLeft + 180 - (SiZ.Width / 2)
@@ -224,7 +224,7 @@ Partial Public Class insatu
                 aa.DrawString(btv, ab, Brushes.Black, PX, PY)
             Else
                 SiZ = aa.MeasureString(btv, ab, 1000, SF)
-                If bto = 1 Then
+                If YousiBairitu = 1 Then
                     ' Subtracting the full width right-aligns the number at PLeft + 175 mm.
                     PX = mh.PLeft + 175 - (SiZ.Width)
                 Else

@@ -4,7 +4,7 @@ Partial Public Class insatu
 
     ''' <summary>
     ''' Draws the wall-quantity table, X direction in the left half and Y in the right, starting at
-    ''' the running vertical cursor bqx and leaving bqx below the bottom rule. bqy, bqz and bra
+    ''' the running vertical cursor bqx and leaving bqx below the bottom rule. bqy, ColumnLineTopY and bra
     ''' record rule positions so the frame lines can be drawn once all rows are known.
     ''' </summary>
     Private Sub 壁量計算X描画(ByVal Gs As Graphics)
@@ -43,8 +43,8 @@ Partial Public Class insatu
         mytop = bqx - sz.Height / 2
         Gs.DrawString(btv, My_Font, Brushes.Black, myleft, mytop)
         bqx += 3
-        ' The centre divider starts from bqz, below the title row, so the title spans both halves.
-        bqz = bqx
+        ' The centre divider starts from ColumnLineTopY, below the title row, so the title spans both halves.
+        ColumnLineTopY = bqx
         Gs.DrawLine(My_Pen, CSng(ma.mh.PLeft), bqx, CSng(ma.mh.PLeft + 181), bqx)
         bqx += 3
 
@@ -491,8 +491,8 @@ SeinoSkip:
         ' The borders are drawn last because their lower end, bqx, depends on the row count.
         Gs.DrawLine(My_Pen, CSng(ma.mh.PLeft), bqy, CSng(ma.mh.PLeft), bqx)
         Gs.DrawLine(My_Pen, CSng(ma.mh.PLeft + 181), bqy, CSng(ma.mh.PLeft + 181), bqx)
-        ' The centre divider starts at bqz, so it does not cut through the title.
-        Gs.DrawLine(My_Pen, CSng(ma.mh.PLeft + 91), bqz, CSng(ma.mh.PLeft + 91), bqx)
+        ' The centre divider starts at ColumnLineTopY, so it does not cut through the title.
+        Gs.DrawLine(My_Pen, CSng(ma.mh.PLeft + 91), ColumnLineTopY, CSng(ma.mh.PLeft + 91), bqx)
         Gs.DrawLine(My_Pen, CSng(ma.mh.PLeft), bra, CSng(ma.mh.PLeft + 181), bra)
 
         My_Font.Dispose()

@@ -25,19 +25,19 @@ Partial Public Class insatu
         ' Every coordinate below is in millimetres, so the offsets are page distances.
         Grap.PageUnit = GraphicsUnit.Millimeter
 
-        ' The margin shrinks by bpu only while bpu is at most 5, e.g. bpu = 3 gives 17 mm. Above 5
-        ' it is fixed at 15 mm. A negative bpu widens it, e.g. -2 gives 22 mm.
-        If bpu <= 5 Then
-            mh.PLeft = 20 - bpu
+        ' The margin shrinks by PrintableOffsetX only while PrintableOffsetX is at most 5, e.g. PrintableOffsetX = 3 gives 17 mm. Above 5
+        ' it is fixed at 15 mm. A negative PrintableOffsetX widens it, e.g. -2 gives 22 mm.
+        If PrintableOffsetX <= 5 Then
+            mh.PLeft = 20 - PrintableOffsetX
         Else
             mh.PLeft = 15
         End If
 
 
-        ' This follows the same rule as the left margin, e.g. bpv = 2 gives 14 mm and anything
+        ' This follows the same rule as the left margin, e.g. PrintableOffsetY = 2 gives 14 mm and anything
         ' above 5 gives 11 mm.
-        If bpv <= 5 Then
-            mh.PTop = 16 - bpv
+        If PrintableOffsetY <= 5 Then
+            mh.PTop = 16 - PrintableOffsetY
         Else
             mh.PTop = 11
         End If
@@ -79,9 +79,9 @@ Partial Public Class insatu
 
         XX = mh.PLeft
 
-        ' When bto is 1.4 the header lines start 5 mm higher than otherwise. They are spaced 3 mm
+        ' When YousiBairitu is 1.4 the header lines start 5 mm higher than otherwise. They are spaced 3 mm
         ' apart in both layouts.
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             YY = mh.PTop - 5
         Else
             YY = mh.PTop - 10
@@ -90,7 +90,7 @@ Partial Public Class insatu
 
         btv = mh.Komoku(0)
         XX = mh.PLeft
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             YY = mh.PTop - 2
         Else
             YY = mh.PTop - 7
@@ -101,7 +101,7 @@ Partial Public Class insatu
             If mh.Komoku(7) <> "" Then
                 btv = ma.ml.sne() & mh.Komoku(7)
                 XX = mh.PLeft
-                If bto = 1.4 Then
+                If YousiBairitu = 1.4 Then
                     YY = mh.PTop + 1
                 Else
                     YY = mh.PTop - 4
@@ -113,13 +113,13 @@ Partial Public Class insatu
             If mh.Komoku(4) <> "" Then
                 btv = ma.ml.snf() & mh.Komoku(4)
                 If mh.Komoku(7) <> "" Then
-                    If bto = 1.4 Then
+                    If YousiBairitu = 1.4 Then
                         YY = mh.PTop + 4
                     Else
                         YY = mh.PTop - 1
                     End If
                 Else
-                    If bto = 1.4 Then
+                    If YousiBairitu = 1.4 Then
                         YY = mh.PTop + 1
                     Else
                         YY = mh.PTop - 4
@@ -136,7 +136,7 @@ Partial Public Class insatu
         ' The watermark text and font are fixed, so it is measured once. Five copies are centred
         ' 50 mm apart from PTop+40 down, around x = 205 mm here and x = 105 mm in the other
         ' branch. The 5000 width keeps it on one line.
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             f_size = 72
             font = New Font(ma.ml.Ό(), f_size, System.Drawing.FontStyle.Bold)
             btw = ma.ml.sng()
@@ -208,48 +208,48 @@ Partial Public Class insatu
         f_size = 10.5
         font = New Font(mh.InsatuFont, f_size, System.Drawing.FontStyle.Regular)
 
-        ' btg is the running page counter. It is read here and advanced after every numbered page.
+        ' RunningPageNo is the running page counter. It is read here and advanced after every numbered page.
         If Checkページ印刷.Checked Then
 
             ' On these pages the counter jumps forward to the stored number only when that is
             ' larger. It never goes backwards.
-            If bpj = 31 And Check平面図.Checked And bth(1) > 0 And bth(1) > btg Then
-                btv = ma.ml.nsy() & bth(1)
-                btg = bth(1)
+            If bpj = 31 And Check平面図.Checked And SectionStartPage(1) > 0 And SectionStartPage(1) > RunningPageNo Then
+                btv = ma.ml.nsy() & SectionStartPage(1)
+                RunningPageNo = SectionStartPage(1)
 
-            ElseIf bpj = 32 And Check金物一覧表.Checked And Check平面図金物.Checked And bth(30) + 1 > 0 And bth(30) + 1 > btg Then
-                btv = ma.ml.nsy() & CStr(bth(30) + 1)
-                btg = bth(30) + 1
+            ElseIf bpj = 32 And Check金物一覧表.Checked And Check平面図金物.Checked And SectionStartPage(30) + 1 > 0 And SectionStartPage(30) + 1 > RunningPageNo Then
+                btv = ma.ml.nsy() & CStr(SectionStartPage(30) + 1)
+                RunningPageNo = SectionStartPage(30) + 1
 
-            ElseIf bpj = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked And bth(30) + 1 > 0 And bth(30) + 1 > btg Then
-                btv = ma.ml.nsy() & CStr(bth(30) + 1)
-                btg = bth(30) + 1
+            ElseIf bpj = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked And SectionStartPage(30) + 1 > 0 And SectionStartPage(30) + 1 > RunningPageNo Then
+                btv = ma.ml.nsy() & CStr(SectionStartPage(30) + 1)
+                RunningPageNo = SectionStartPage(30) + 1
 
             Else
 
                 ' With a cover page, the counter is printed as it is.
                 If Check表紙.Checked Then
-                    btv = ma.ml.nsy() & btg
+                    btv = ma.ml.nsy() & RunningPageNo
                 Else
                     ' Fix truncates the start number, e.g. "2.7" becomes 2. A blank, zero or
                     ' negative start leaves the counter unchanged.
                     If Fix(Val(Text印刷開始番号.Text)) <= 0 Then
-                        btv = ma.ml.nsy() & btg
+                        btv = ma.ml.nsy() & RunningPageNo
                     Else
-                        ' The start number offsets the counter, e.g. btg = 1 with start 5 prints
+                        ' The start number offsets the counter, e.g. RunningPageNo = 1 with start 5 prints
                         ' 5.
-                        btv = ma.ml.nsy() & CStr(btg + Fix(Val(Text印刷開始番号.Text)) - 1)
+                        btv = ma.ml.nsy() & CStr(RunningPageNo + Fix(Val(Text印刷開始番号.Text)) - 1)
                     End If
                 End If
             End If
-            btg = btg + 1
+            RunningPageNo = RunningPageNo + 1
 
             If Check頁印刷中央下.Checked = True Then
                 btv = btv & ma.ml.nsz()
                 CenSize = Grap.MeasureString(btv, font, 1000, cen)
-                ' Only bto = 1 centres on PLeft+90. Every other value, 1.4 included, centres on
+                ' Only YousiBairitu = 1 centres on PLeft+90. Every other value, 1.4 included, centres on
                 ' PLeft+180.
-                If bto = 1 Then
+                If YousiBairitu = 1 Then
                     XX = (mh.PLeft + 90) - CenSize.Width / 2
                 Else
                     XX = (mh.PLeft + 180) - CenSize.Width / 2
@@ -260,9 +260,9 @@ Partial Public Class insatu
                 Grap.DrawString(btv, font, Brushes.Black, XX, YY)
             Else
                 CenSize = Grap.MeasureString(btv, font, 1000, cen)
-                If bto = 1 Then
+                If YousiBairitu = 1 Then
                     ' The page number is right-aligned so that it ends at PLeft+175, or PLeft+385
-                    ' for other bto values.
+                    ' for other YousiBairitu values.
                     XX = (mh.PLeft + 175) - CenSize.Width
                 Else
                     XX = (mh.PLeft + 385) - CenSize.Width

@@ -23,19 +23,19 @@ Partial Public Class insatu
         ' Every x, y and measured size below is in millimetres only because of this setting. Font
         ' sizes stay in points.
         g.PageUnit = GraphicsUnit.Millimeter
-        ' bpu shifts the left margin to 20 - bpu, so bpu = 3 gives 17 mm. Any bpu above 5 is held
-        ' at 15 mm, the same as bpu = 5. The margin is stored on ma.mh, so it stays set after this
+        ' PrintableOffsetX shifts the left margin to 20 - PrintableOffsetX, so PrintableOffsetX = 3 gives 17 mm. Any PrintableOffsetX above 5 is held
+        ' at 15 mm, the same as PrintableOffsetX = 5. The margin is stored on ma.mh, so it stays set after this
         ' page is drawn.
-        If bpu <= 5 Then
-            ma.mh.PLeft = 20 - bpu
+        If PrintableOffsetX <= 5 Then
+            ma.mh.PLeft = 20 - PrintableOffsetX
         Else
             ma.mh.PLeft = 15
         End If
 
-        ' The top margin follows the same rule from bpv: 16 - bpv, held at 11 mm above 5. For
-        ' example, bpv = 2 gives 14 mm.
-        If bpv <= 5 Then
-            ma.mh.PTop = 16 - bpv
+        ' The top margin follows the same rule from PrintableOffsetY: 16 - PrintableOffsetY, held at 11 mm above 5. For
+        ' example, PrintableOffsetY = 2 gives 14 mm.
+        If PrintableOffsetY <= 5 Then
+            ma.mh.PTop = 16 - PrintableOffsetY
         Else
             ma.mh.PTop = 11
         End If
@@ -144,7 +144,7 @@ Partial Public Class insatu
 
             ' The page number is right aligned with its right edge at PLeft + 150. Space throws on
             ' a negative count, so a page string longer than 10 characters stops the drawing.
-            btv = bth(0)
+            btv = SectionStartPage(0)
             btv = Space(10 - Len(btv)) & btv                  '文体を長くして左側に空白
             textSize = g.MeasureString(btv, fnt, 2000, fmt)
             x = ma.mh.PLeft + 150 - Math.Round(textSize.Width, 0)
@@ -162,11 +162,11 @@ Partial Public Class insatu
             y = bqx - Math.Round(textSize.Height / 2, 0)
             g.DrawString(btv, fnt, Brushes.Black, x, y)
 
-            ' Rows under the plan view get page numbers counted on from bth(1), not read from bth.
-            ' Each floor takes one page, and Kaidate + 1 is the number of floors. With bth(1) = 5
+            ' Rows under the plan view get page numbers counted on from SectionStartPage(1), not read from SectionStartPage.
+            ' Each floor takes one page, and Kaidate + 1 is the number of floors. With SectionStartPage(1) = 5
             ' and Kaidate = 1, the next row shows 7.
-            pageNo = bth(1)
-            btv = bth(1)
+            pageNo = SectionStartPage(1)
+            btv = SectionStartPage(1)
             btv = Space(10 - Len(btv)) & btv                  '文体を長くして左側に空白
             textSize = g.MeasureString(btv, fnt, 2000, fmt)
             x = ma.mh.PLeft + 150 - Math.Round(textSize.Width, 0)
@@ -176,8 +176,8 @@ Partial Public Class insatu
 
             pageNo = pageNo + ma.mh.Kaidate + 1
 
-            ' This row and its pages appear only for KeisanHoho 11 or 12 with bul set.
-            If (ma.mh.KeisanHoho = 11 Or ma.mh.KeisanHoho = 12) And bul Then
+            ' This row and its pages appear only for KeisanHoho 11 or 12 with 準耐力壁有Flg set.
+            If (ma.mh.KeisanHoho = 11 Or ma.mh.KeisanHoho = 12) And 準耐力壁有Flg Then
                 btv = ma.ml.luy
                 textSize = g.MeasureString(btv, fnt, 2000, fmt)
                 btv = ma.ml.ΜЁ()
@@ -216,7 +216,7 @@ Partial Public Class insatu
 
                 ' When the row above was also listed, this section takes two pages per floor, so
                 ' Kaidate = 1 adds 4.
-                If (ma.mh.KeisanHoho = 11 Or ma.mh.KeisanHoho = 12) And bul Then
+                If (ma.mh.KeisanHoho = 11 Or ma.mh.KeisanHoho = 12) And 準耐力壁有Flg Then
                     pageNo = pageNo + ((ma.mh.Kaidate + 1) * 2)
                 Else
                     pageNo = pageNo + ma.mh.Kaidate + 1
@@ -298,7 +298,7 @@ Partial Public Class insatu
                 y = bqx - Math.Round(textSize.Height / 2, 0)
                 g.DrawString(btv, fnt, Brushes.Black, x, y)
 
-                btv = bth(2)
+                btv = SectionStartPage(2)
                 btv = Space(10 - Len(btv)) & btv                  '文体を長くして左側に空白
                 textSize = g.MeasureString(btv, fnt, 2000, fmt)
                 x = ma.mh.PLeft + 150 - Math.Round(textSize.Width, 0)
@@ -313,7 +313,7 @@ Partial Public Class insatu
                 y = bqx - Math.Round(textSize.Height / 2, 0)
                 g.DrawString(btv, fnt, Brushes.Black, x, y)
 
-                btv = bth(2)
+                btv = SectionStartPage(2)
                 btv = Space(10 - Len(btv)) & btv                  '文体を長くして左側に空白
                 textSize = g.MeasureString(btv, fnt, 2000, fmt)
                 x = ma.mh.PLeft + 150 - Math.Round(textSize.Width, 0)
@@ -365,7 +365,7 @@ Partial Public Class insatu
             y = bqx - Math.Round(textSize.Height / 2, 0)
             g.DrawString(btv, fnt, Brushes.Black, x, y)
 
-            btv = bth(3)
+            btv = SectionStartPage(3)
             btv = Space(10 - Len(btv)) & btv                  '文体を長くして左側に空白
             textSize = g.MeasureString(btv, fnt, 2000, fmt)
             x = ma.mh.PLeft + 150 - Math.Round(textSize.Width, 0)
@@ -381,7 +381,7 @@ Partial Public Class insatu
             y = bqx - Math.Round(textSize.Height / 2, 0)
             g.DrawString(btv, fnt, Brushes.Black, x, y)
 
-            btv = bth(21)
+            btv = SectionStartPage(21)
             btv = Space(10 - Len(btv)) & btv                  '文体を長くして左側に空白
             textSize = g.MeasureString(btv, fnt, 2000, fmt)
             x = ma.mh.PLeft + 150 - Math.Round(textSize.Width, 0)
@@ -407,13 +407,13 @@ Partial Public Class insatu
 
                 '用紙左端を０ｍｍとして表示する文字の座標をセット
                 x = ma.mh.PLeft + 40
-                ' textSize still holds the size measured for the bth(21) number, so this row is
+                ' textSize still holds the size measured for the SectionStartPage(21) number, so this row is
                 ' centred with that height.
                 y = bqx - Math.Round(textSize.Height / 2, 0)
                 g.DrawString(btv, fnt, Brushes.Black, x, y)
 
-                ' The extra row is listed one page after bth(21).
-                btv = bth(21) + 1
+                ' The extra row is listed one page after SectionStartPage(21).
+                btv = SectionStartPage(21) + 1
                 btv = Space(10 - Len(btv)) & btv                  '文体を長くして左側に空白
                 textSize = g.MeasureString(btv, fnt, 2000, fmt)
                 x = ma.mh.PLeft + 150 - Math.Round(textSize.Width, 0)
@@ -433,7 +433,7 @@ Partial Public Class insatu
             y = bqx - Math.Round(textSize.Height / 2, 0)
             g.DrawString(btv, fnt, Brushes.Black, x, y)
 
-            btv = bth(25)
+            btv = SectionStartPage(25)
             btv = Space(10 - Len(btv)) & btv                  '文体を長くして左側に空白
             textSize = g.MeasureString(btv, fnt, 2000, fmt)
             x = ma.mh.PLeft + 150 - Math.Round(textSize.Width, 0)
@@ -456,7 +456,7 @@ Partial Public Class insatu
             y = bqx - Math.Round(textSize.Height / 2, 0)
             g.DrawString(btv, fnt, Brushes.Black, x, y)
 
-            btv = bth(26)
+            btv = SectionStartPage(26)
             btv = Space(10 - Len(btv)) & btv                  '文体を長くして左側に空白
             textSize = g.MeasureString(btv, fnt, 2000, fmt)
             x = ma.mh.PLeft + 150 - Math.Round(textSize.Width, 0)
@@ -479,7 +479,7 @@ Partial Public Class insatu
             y = bqx - Math.Round(textSize.Height / 2, 0)
             g.DrawString(btv, fnt, Brushes.Black, x, y)
 
-            btv = bth(4)
+            btv = SectionStartPage(4)
             btv = Space(10 - Len(btv)) & btv                  '文体を長くして左側に空白
             textSize = g.MeasureString(btv, fnt, 2000, fmt)
             x = ma.mh.PLeft + 150 - Math.Round(textSize.Width, 0)
@@ -503,7 +503,7 @@ Partial Public Class insatu
             y = bqx - Math.Round(textSize.Height / 2, 0)
             g.DrawString(btv, fnt, Brushes.Black, x, y)
 
-            btv = bth(5)
+            btv = SectionStartPage(5)
             btv = Space(10 - Len(btv)) & btv                  '文体を長くして左側に空白
             textSize = g.MeasureString(btv, fnt, 2000, fmt)
             x = ma.mh.PLeft + 150 - Math.Round(textSize.Width, 0)
@@ -521,7 +521,7 @@ Partial Public Class insatu
             y = bqx - Math.Round(textSize.Height / 2, 0)
             g.DrawString(btv, fnt, Brushes.Black, x, y)
 
-            btv = bth(20)
+            btv = SectionStartPage(20)
             btv = Space(10 - Len(btv)) & btv                  '文体を長くして左側に空白
             textSize = g.MeasureString(btv, fnt, 2000, fmt)
             x = ma.mh.PLeft + 150 - Math.Round(textSize.Width, 0)
@@ -549,7 +549,7 @@ Partial Public Class insatu
                 y = bqx - Math.Round(textSize.Height / 2, 0)
                 g.DrawString(btv, fnt, Brushes.Black, x, y)
 
-                btv = bth(6)
+                btv = SectionStartPage(6)
                 btv = Space(10 - Len(btv)) & btv                  '文体を長くして左側に空白
                 textSize = g.MeasureString(btv, fnt, 2000, fmt)
                 x = ma.mh.PLeft + 150 - Math.Round(textSize.Width, 0)
@@ -568,7 +568,7 @@ Partial Public Class insatu
             y = bqx - Math.Round(textSize.Height / 2, 0)
             g.DrawString(btv, fnt, Brushes.Black, x, y)
 
-            btv = bth(7)
+            btv = SectionStartPage(7)
             btv = Space(10 - Len(btv)) & btv                  '文体を長くして左側に空白
             textSize = g.MeasureString(btv, fnt, 2000, fmt)
             x = ma.mh.PLeft + 150 - Math.Round(textSize.Width, 0)
@@ -591,7 +591,7 @@ Partial Public Class insatu
             y = bqx - Math.Round(textSize.Height / 2, 0)
             g.DrawString(btv, fnt, Brushes.Black, x, y)
 
-            btv = bth(10)
+            btv = SectionStartPage(10)
             btv = Space(10 - Len(btv)) & btv                  '文体を長くして左側に空白
             textSize = g.MeasureString(btv, fnt, 2000, fmt)
             x = ma.mh.PLeft + 150 - Math.Round(textSize.Width, 0)
@@ -614,7 +614,7 @@ Partial Public Class insatu
             y = bqx - Math.Round(textSize.Height / 2, 0)
             g.DrawString(btv, fnt, Brushes.Black, x, y)
 
-            btv = bth(11)
+            btv = SectionStartPage(11)
             btv = Space(10 - Len(btv)) & btv                  '文体を長くして左側に空白
             textSize = g.MeasureString(btv, fnt, 2000, fmt)
             x = ma.mh.PLeft + 150 - Math.Round(textSize.Width, 0)
@@ -638,7 +638,7 @@ Partial Public Class insatu
             y = bqx - Math.Round(textSize.Height / 2, 0)
             g.DrawString(btv, fnt, Brushes.Black, x, y)
 
-            btv = bth(14)
+            btv = SectionStartPage(14)
             btv = Space(10 - Len(btv)) & btv                  '文体を長くして左側に空白
             textSize = g.MeasureString(btv, fnt, 2000, fmt)
             x = ma.mh.PLeft + 150 - Math.Round(textSize.Width, 0)
@@ -663,7 +663,7 @@ Partial Public Class insatu
             y = bqx - Math.Round(textSize.Height / 2, 0)
             g.DrawString(btv, fnt, Brushes.Black, x, y)
 
-            btv = bth(15)
+            btv = SectionStartPage(15)
             btv = Space(10 - Len(btv)) & btv                  '文体を長くして左側に空白
             textSize = g.MeasureString(btv, fnt, 2000, fmt)
             x = ma.mh.PLeft + 150 - Math.Round(textSize.Width, 0)
@@ -689,7 +689,7 @@ Partial Public Class insatu
                 y = bqx - Math.Round(textSize.Height / 2, 0)
                 g.DrawString(btv, fnt, Brushes.Black, x, y)
 
-                btv = bth(16)
+                btv = SectionStartPage(16)
                 btv = Space(10 - Len(btv)) & btv                  '文体を長くして左側に空白
                 textSize = g.MeasureString(btv, fnt, 2000, fmt)
                 x = ma.mh.PLeft + 150 - Math.Round(textSize.Width, 0)
@@ -715,7 +715,7 @@ Partial Public Class insatu
             y = bqx - Math.Round(textSize.Height / 2, 0)
             g.DrawString(btv, fnt, Brushes.Black, x, y)
 
-            btv = bth(18)
+            btv = SectionStartPage(18)
             btv = Space(10 - Len(btv)) & btv                  '文体を長くして左側に空白
             textSize = g.MeasureString(btv, fnt, 2000, fmt)
             x = ma.mh.PLeft + 150 - Math.Round(textSize.Width, 0)
@@ -750,7 +750,7 @@ Partial Public Class insatu
             y = bqx - Math.Round(textSize.Height / 2, 0)
             g.DrawString(btv, fnt, Brushes.Black, x, y)
 
-            btv = bth(17)
+            btv = SectionStartPage(17)
             btv = Space(10 - Len(btv)) & btv                  '文体を長くして左側に空白
             textSize = g.MeasureString(btv, fnt, 2000, fmt)
             x = ma.mh.PLeft + 150 - Math.Round(textSize.Width, 0)

@@ -45,16 +45,16 @@ Partial Public Class insatu
         ' All positions below are millimetres; the sizes passed to Font stay in points.
         aa.PageUnit = GraphicsUnit.Millimeter
 
-        ' Takes bpu off a 20 mm left margin, capped at 5: bpu = 3 gives 17 mm, anything above 5
-        ' gives 15 mm, and a negative bpu widens the margin.
-        If bpu <= 5 Then
-            ma.mh.PLeft = 20 - bpu
+        ' Takes PrintableOffsetX off a 20 mm left margin, capped at 5: PrintableOffsetX = 3 gives 17 mm, anything above 5
+        ' gives 15 mm, and a negative PrintableOffsetX widens the margin.
+        If PrintableOffsetX <= 5 Then
+            ma.mh.PLeft = 20 - PrintableOffsetX
         Else
             ma.mh.PLeft = 15
         End If
-        ' Same rule for the top margin from 16 mm: bpv = 2 gives 14 mm, above 5 gives 11 mm.
-        If bpv <= 5 Then
-            ma.mh.PTop = 16 - bpv
+        ' Same rule for the top margin from 16 mm: PrintableOffsetY = 2 gives 14 mm, above 5 gives 11 mm.
+        If PrintableOffsetY <= 5 Then
+            ma.mh.PTop = 16 - PrintableOffsetY
         Else
             ma.mh.PTop = 11
         End If
@@ -295,7 +295,7 @@ GTO12:
             k = k + ma.mh.Kaidate + 1
 
             If ma.mh.KeisanHoho = 11 Or ma.mh.KeisanHoho = 12 Then
-                If bul = True Then
+                If 準耐力壁有Flg = True Then
                     btv = ma.ml.luy()
                     ss2 = aa.MeasureString(btv, gp, 2000, sf)
                     btv = ma.ml.ΜЁ()
@@ -777,8 +777,8 @@ GTO没:
                 Next
             End If
 
-            If brk = 1 Then
-                ' With brk = 1 two pages share a sheet; Fix(X / 2 + 0.6) rounds up for whole X: 1
+            If 縮小印刷Flg = 1 Then
+                ' With 縮小印刷Flg = 1 two pages share a sheet; Fix(X / 2 + 0.6) rounds up for whole X: 1
                 ' → 1, 3 → 2, 4 → 2.
                 X = Fix(X / 2 + 0.6)
             End If
@@ -880,7 +880,7 @@ GTO没2:
                     Next
                 Next
             End If
-            If brk = 1 Then
+            If 縮小印刷Flg = 1 Then
                 X = Fix(X / 2 + 0.6)
             End If
 
@@ -905,9 +905,9 @@ GTO没2:
             yp = bqx - Math.Round(ss2.Height / 2, 0)
             aa.DrawString(btv, gp, Brushes.Black, xp, yp)
 
-            ' With brk = 1 the diagonal frames take half as many pages, rounded up as above, plus
+            ' With 縮小印刷Flg = 1 the diagonal frames take half as many pages, rounded up as above, plus
             ' one page.
-            If brk = 1 Then
+            If 縮小印刷Flg = 1 Then
                 X = Fix(ma.mh.NanameSinCount / 2 + 0.6)
             Else
                 X = ma.mh.NanameSinCount
@@ -999,8 +999,8 @@ GTO没2:
             yp = bqx - Math.Round(ss2.Height / 2, 0)
             aa.DrawString(btv, gp, Brushes.Black, xp, yp)
 
-            ' With brk = 1 the whole section counts as one page; otherwise one per level.
-            If brk = 1 Then
+            ' With 縮小印刷Flg = 1 the whole section counts as one page; otherwise one per level.
+            If 縮小印刷Flg = 1 Then
                 k = k + 1
             Else
                 k = k + ma.mh.Kaidate + 1
@@ -1029,8 +1029,8 @@ GTO没2:
             xp = ma.mh.PLeft + 150 - Math.Round(ss2.Width, 0)
             yp = bqx - Math.Round(ss2.Height / 2, 0)
             aa.DrawString(btv, gp, Brushes.Black, xp, yp)
-            ' With brk = 1 one page per level; otherwise two per level.
-            If brk = 1 Then
+            ' With 縮小印刷Flg = 1 one page per level; otherwise two per level.
+            If 縮小印刷Flg = 1 Then
                 k = k + ma.mh.Kaidate + 1
             Else
                 k = k + (ma.mh.Kaidate + 1) * 2

@@ -6,7 +6,7 @@ Partial Public Class insatu
     ''' <summary>
     ''' Draws the whole performance-grade page onto gr. Every x position is PLeft plus an offset
     ''' inside a table 180 units wide, and bqx is the y cursor that moves down the page. bqy holds
-    ''' the top of the current framed table, for its side borders, and bqz holds the top of its
+    ''' the top of the current framed table, for its side borders, and ColumnLineTopY holds the top of its
     ''' column dividers.
     ''' </summary>
     Private Sub 準耐力壁等計算描画2(ByVal gr As System.Drawing.Graphics)
@@ -134,8 +134,8 @@ Partial Public Class insatu
         gr.DrawString(btv, fnt, System.Drawing.Brushes.Black, x, y)
 
         bqx = bqx + 4
-        ' bqz marks where the divider at PLeft+40 starts, below the grade row.
-        bqz = bqx
+        ' ColumnLineTopY marks where the divider at PLeft+40 starts, below the grade row.
+        ColumnLineTopY = bqx
 
         gr.DrawLine(pen, CSng(ma.mh.PLeft), bqx, CSng(ma.mh.PLeft + 180), bqx)
         bqx = bqx + 4
@@ -268,7 +268,7 @@ Partial Public Class insatu
         gr.DrawLine(pen, CSng(ma.mh.PLeft), bqy, CSng(ma.mh.PLeft), bqx)
         gr.DrawLine(pen, CSng(ma.mh.PLeft + 180), bqy, CSng(ma.mh.PLeft + 180), bqx)
         pen.Width = 0.1
-        gr.DrawLine(pen, ma.mh.PLeft + 40, bqz, ma.mh.PLeft + 40, bqx)
+        gr.DrawLine(pen, ma.mh.PLeft + 40, ColumnLineTopY, ma.mh.PLeft + 40, bqx)
         pen.Width = 0.3
         ' A 5-unit gap separates this table from the next.
         bqx = bqx + 5
@@ -295,7 +295,7 @@ Partial Public Class insatu
 
         pen.Width = 0.3
         bqx = bqx + 4
-        bqz = bqx
+        ColumnLineTopY = bqx
         gr.DrawLine(pen, CSng(ma.mh.PLeft), bqx, CSng(ma.mh.PLeft + 180), bqx)
         bqx = bqx + 4
         btv = ma.ml.lmh
@@ -728,15 +728,15 @@ Partial Public Class insatu
 
         pen.Width = 0.1
         ' These divider offsets must stay aligned with the header centers above.
-        gr.DrawLine(pen, ma.mh.PLeft + 12.5, bqz, ma.mh.PLeft + 12.5, bqx)
-        gr.DrawLine(pen, ma.mh.PLeft + 25, bqz, ma.mh.PLeft + 25, bqx)
-        gr.DrawLine(pen, ma.mh.PLeft + 45, bqz, ma.mh.PLeft + 45, bqx)
-        gr.DrawLine(pen, ma.mh.PLeft + 65, bqz, ma.mh.PLeft + 65, bqx)
-        gr.DrawLine(pen, ma.mh.PLeft + 90, bqz, ma.mh.PLeft + 90, bqx)
-        gr.DrawLine(pen, ma.mh.PLeft + 110, bqz, ma.mh.PLeft + 110, bqx)
+        gr.DrawLine(pen, ma.mh.PLeft + 12.5, ColumnLineTopY, ma.mh.PLeft + 12.5, bqx)
+        gr.DrawLine(pen, ma.mh.PLeft + 25, ColumnLineTopY, ma.mh.PLeft + 25, bqx)
+        gr.DrawLine(pen, ma.mh.PLeft + 45, ColumnLineTopY, ma.mh.PLeft + 45, bqx)
+        gr.DrawLine(pen, ma.mh.PLeft + 65, ColumnLineTopY, ma.mh.PLeft + 65, bqx)
+        gr.DrawLine(pen, ma.mh.PLeft + 90, ColumnLineTopY, ma.mh.PLeft + 90, bqx)
+        gr.DrawLine(pen, ma.mh.PLeft + 110, ColumnLineTopY, ma.mh.PLeft + 110, bqx)
 
-        gr.DrawLine(pen, ma.mh.PLeft + 130, bqz, ma.mh.PLeft + 130, bqx)
-        gr.DrawLine(pen, ma.mh.PLeft + 155, bqz, ma.mh.PLeft + 155, bqx)
+        gr.DrawLine(pen, ma.mh.PLeft + 130, ColumnLineTopY, ma.mh.PLeft + 130, bqx)
+        gr.DrawLine(pen, ma.mh.PLeft + 155, ColumnLineTopY, ma.mh.PLeft + 155, bqx)
 
         pen.Width = 0.3
         bqx = bqx + 5
@@ -752,7 +752,7 @@ Partial Public Class insatu
 
         pen.Width = 0.3
         bqx = bqx + 4
-        bqz = bqx
+        ColumnLineTopY = bqx
         gr.DrawLine(pen, CSng(ma.mh.PLeft), bqx, CSng(ma.mh.PLeft + 180), bqx)
         bqx = bqx + 4
         btv = ma.ml.lmh
@@ -1005,15 +1005,15 @@ jump5:
         gr.DrawLine(pen, CSng(ma.mh.PLeft + 180), bqy, CSng(ma.mh.PLeft + 180), bqx)
         pen.Width = 0.1
 
-        gr.DrawLine(pen, ma.mh.PLeft + 12.5, bqz, ma.mh.PLeft + 12.5, bqx)
-        gr.DrawLine(pen, ma.mh.PLeft + 25, bqz, ma.mh.PLeft + 25, bqx)
-        gr.DrawLine(pen, ma.mh.PLeft + 75, bqz, ma.mh.PLeft + 75, bqx)
-        gr.DrawLine(pen, ma.mh.PLeft + 125, bqz, ma.mh.PLeft + 125, bqx)
+        gr.DrawLine(pen, ma.mh.PLeft + 12.5, ColumnLineTopY, ma.mh.PLeft + 12.5, bqx)
+        gr.DrawLine(pen, ma.mh.PLeft + 25, ColumnLineTopY, ma.mh.PLeft + 25, bqx)
+        gr.DrawLine(pen, ma.mh.PLeft + 75, ColumnLineTopY, ma.mh.PLeft + 75, bqx)
+        gr.DrawLine(pen, ma.mh.PLeft + 125, ColumnLineTopY, ma.mh.PLeft + 125, bqx)
 
-        ' The quasi-bearing wall tables print only when the checkbox is on and bul is True.
+        ' The quasi-bearing wall tables print only when the checkbox is on and 準耐力壁有Flg is True.
         If My.Forms.maincad.Check性能準耐力壁割合.Checked = True Then
 
-            If bul Then
+            If 準耐力壁有Flg Then
                 fontSize = 9
                 fnt.Dispose()
                 fnt = New Font(ma.mh.InsatuFont, fontSize, FontStyle.Regular)
@@ -1032,7 +1032,7 @@ jump5:
                 gr.DrawString(btv, fnt, System.Drawing.Brushes.Black, x, y)
 
                 bqx = bqx + 3
-                bqz = bqx
+                ColumnLineTopY = bqx
 
                 gr.DrawLine(pen, CSng(ma.mh.PLeft), bqx, CSng(ma.mh.PLeft + 180), bqx)
                 bqx = bqx + 3
@@ -1200,8 +1200,8 @@ jump6:
                 pen.Width = 0.1
 
                 ' These dividers must match the 10, 60 and 140 column centers.
-                gr.DrawLine(pen, ma.mh.PLeft + 20, bqz, ma.mh.PLeft + 20, bqx)
-                gr.DrawLine(pen, ma.mh.PLeft + 100, bqz, ma.mh.PLeft + 100, bqx)
+                gr.DrawLine(pen, ma.mh.PLeft + 20, ColumnLineTopY, ma.mh.PLeft + 20, bqx)
+                gr.DrawLine(pen, ma.mh.PLeft + 100, ColumnLineTopY, ma.mh.PLeft + 100, bqx)
 
                 bqx = bqx + 4
                 bqy = bqx
@@ -1214,7 +1214,7 @@ jump6:
                 y = bqx - sz.Height / 2
                 gr.DrawString(btv, fnt, System.Drawing.Brushes.Black, x, y)
                 bqx = bqx + 3
-                bqz = bqx
+                ColumnLineTopY = bqx
 
                 gr.DrawLine(pen, CSng(ma.mh.PLeft), bqx, CSng(ma.mh.PLeft + 180), bqx)
                 bqx = bqx + 3
@@ -1367,9 +1367,9 @@ jump6:
                 pen.Width = 0.1
 
                 ' These dividers must match the 46.5, 99.5 and 153 column centers.
-                gr.DrawLine(pen, ma.mh.PLeft + 20, bqz, ma.mh.PLeft + 20, bqx)
-                gr.DrawLine(pen, ma.mh.PLeft + 73, bqz, ma.mh.PLeft + 73, bqx)
-                gr.DrawLine(pen, ma.mh.PLeft + 126, bqz, ma.mh.PLeft + 126, bqx)
+                gr.DrawLine(pen, ma.mh.PLeft + 20, ColumnLineTopY, ma.mh.PLeft + 20, bqx)
+                gr.DrawLine(pen, ma.mh.PLeft + 73, ColumnLineTopY, ma.mh.PLeft + 73, bqx)
+                gr.DrawLine(pen, ma.mh.PLeft + 126, ColumnLineTopY, ma.mh.PLeft + 126, bqx)
 
                 ' Here bsq holds only the ground-floor count. The footnote is skipped only when
                 ' that count, the upper-floor count and all four JUNKabeRyo15 values are zero.

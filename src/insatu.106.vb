@@ -282,7 +282,7 @@ Partial Public Class insatu
     ''' example, seven 1-byte characters followed by a 2-byte one reach 9 bytes, so only the first 7
     ''' are kept. Empty text, or text of 8 bytes or fewer, is left unchanged.
     ''' </summary>
-    Private Sub tbr()
+    Private Sub TruncatePstrToByteLimit()
 
         Dim On1 As String
 

@@ -159,9 +159,9 @@ Partial Public Class insatu
                                 bpn = 100
                                 brj = 100
                                 YukaKukakuHoko = 100
-                                btg = 1
+                                RunningPageNo = 1
                                 ' Finishing pattern used throughout. Every counter is parked
-                                ' at 100, which no Case handles, and btg returns to 1. The
+                                ' at 100, which no Case handles, and RunningPageNo returns to 1. The
                                 ' preview dialog is then pointed at PrintDocument4, so printing
                                 ' from the preview prints PrintDocument4; its BeginPrint starts
                                 ' the counters again and its PrintPage runs this handler.
@@ -183,19 +183,19 @@ Partial Public Class insatu
                             ElseIf 印刷順4_1 = 5 Then
                                 GoTo 平面図柱負担面積
                             End If
-                            ' bth(1) is taken only on the first pass, and here it is btg itself,
-                            ' whereas 平面図印刷 stores btg - 1. btg then skips one page per floor
+                            ' SectionStartPage(1) is taken only on the first pass, and here it is RunningPageNo itself,
+                            ' whereas 平面図印刷 stores RunningPageNo - 1. RunningPageNo then skips one page per floor
                             ' for the plans that are not drawn here; Kaidate = 1 adds 2.
-                            If 印刷順4_1 <= 2 And bth(1) = 0 Then
-                                bth(1) = btg
+                            If 印刷順4_1 <= 2 And SectionStartPage(1) = 0 Then
+                                SectionStartPage(1) = RunningPageNo
                             End If
-                            btg = btg + Kaidate + 1
+                            RunningPageNo = RunningPageNo + Kaidate + 1
 
-                            ' KeisanHoho 11 or 12 with bul reserves a second set, matching
+                            ' KeisanHoho 11 or 12 with 準耐力壁有Flg reserves a second set, matching
                             ' the extra 平面図B1 pages of the drawn path. Example: Kaidate = 1
                             ' then reserves 4 pages in all.
-                            If (KeisanHoho = 11 Or KeisanHoho = 12) And bul = True Then
-                                btg = btg + Kaidate + 1
+                            If (KeisanHoho = 11 Or KeisanHoho = 12) And 準耐力壁有Flg = True Then
+                                RunningPageNo = RunningPageNo + Kaidate + 1
                             End If
 
                             ' Only the first ticked follow-on page is picked here. Each one
@@ -392,8 +392,8 @@ Partial Public Class insatu
                                 表紙印刷順 = 表紙印刷順 + 1
                             End If
                         Else
-                            ' In A3 plan mode the hardware plan is not drawn. bth(30) takes btg
-                            ' - 1 and btg skips Kaidate + 1 pages. bth(30) is overwritten here
+                            ' In A3 plan mode the hardware plan is not drawn. SectionStartPage(30) takes RunningPageNo
+                            ' - 1 and RunningPageNo skips Kaidate + 1 pages. SectionStartPage(30) is overwritten here
                             ' rather than set once.
                             If CheckＮ値一覧.Checked = True Then
                                 If Check金物一覧表.Checked = False And Check平面図金物.Checked = False Then
@@ -404,12 +404,12 @@ Partial Public Class insatu
                                     ElseIf Check金物一覧表.Checked = False And 印刷順4_1 = 1 Then
                                         ' No page is drawn on this branch. The section moves
                                         ' on in the same call after reserving the numbering.
-                                        bth(30) = btg - 1
-                                        btg = btg + Kaidate + 1
+                                        SectionStartPage(30) = RunningPageNo - 1
+                                        RunningPageNo = RunningPageNo + Kaidate + 1
                                         表紙印刷順 = 表紙印刷順 + 1
                                     ElseIf Check平面図金物.Checked = True And 印刷順4_1 = 2 Then
-                                        bth(30) = btg - 1
-                                        btg = btg + Kaidate + 1
+                                        SectionStartPage(30) = RunningPageNo - 1
+                                        RunningPageNo = RunningPageNo + Kaidate + 1
                                         表紙印刷順 = 表紙印刷順 + 1
                                     End If
                                 End If
@@ -541,10 +541,10 @@ Partial Public Class insatu
                         End If
 
                         If Check性能胴差通し柱.Checked = True Then
-                            ' bth(18) is stored as btg here, before the label runs. The btg - 1
+                            ' SectionStartPage(18) is stored as RunningPageNo here, before the label runs. The RunningPageNo - 1
                             ' assignment at 性能胴差通し柱 is therefore skipped on this path.
-                            If bth(18) = 0 Then
-                                bth(18) = btg
+                            If SectionStartPage(18) = 0 Then
+                                SectionStartPage(18) = RunningPageNo
                             End If
 
                             GoTo 性能胴差通し柱
@@ -564,24 +564,24 @@ Partial Public Class insatu
                         End If
 
                         If Check性能床倍率.Checked = True Then
-                            ' bth(17) takes btg when 性能床倍率 is ticked. No page is drawn for it
+                            ' SectionStartPage(17) takes RunningPageNo when 性能床倍率 is ticked. No page is drawn for it
                             ' here; it only adds one to the contents count below.
-                            If bth(17) = 0 Then
-                                bth(17) = btg
+                            If SectionStartPage(17) = 0 Then
+                                SectionStartPage(17) = RunningPageNo
                             End If
                         End If
 
                         ' Contents check, repeated at the end of most sections. 目次ページカウント is
-                        ' the largest positive value in bth(1) to bth(30), plus one when 性能床倍率
-                        ' is ticked. Example: bth(3) = 4 and bth(6) = 9 with the rest 0 give 9,
+                        ' the largest positive value in SectionStartPage(1) to SectionStartPage(30), plus one when 性能床倍率
+                        ' is ticked. Example: SectionStartPage(3) = 4 and SectionStartPage(6) = 9 with the rest 0 give 9,
                         ' or 10 with 床倍率. If the result differs from 目次ページ数, the run goes on
                         ' towards Case 20 and 目次最終描画. If it is equal, the job ends without
                         ' that page.
                         If Check目次印刷.Checked Then
                             目次ページカウント = 0
                             For k = 1 To 30
-                                If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
-                                    目次ページカウント = Val(bth(k))
+                                If (Val(SectionStartPage(k)) > 0) And (目次ページカウント < Val(SectionStartPage(k))) Then
+                                    目次ページカウント = Val(SectionStartPage(k))
                                 End If
                             Next
 
@@ -599,7 +599,7 @@ Partial Public Class insatu
                                 bpn = 100
                                 brj = 100
                                 YukaKukakuHoko = 100
-                                btg = 1
+                                RunningPageNo = 1
                                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                                 e.HasMorePages = False
                                 Exit Sub
@@ -613,11 +613,11 @@ Partial Public Class insatu
                             ツールバー.Items.Item(ml.obc()).Enabled = False
                         End If
                         ' Case 20 prints the final contents page after every section has run
-                        ' and recorded its page in bth.
+                        ' and recorded its page in SectionStartPage.
                         If Check目次印刷.Checked Then
                             GoTo 目次印刷
                         End If
-                        btg = 1
+                        RunningPageNo = 1
                         PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                         e.HasMorePages = False
                         Exit Sub
@@ -644,7 +644,7 @@ Print_Page1:
                 bpn = 100
                 brj = 100
                 YukaKukakuHoko = 100
-                btg = 1
+                RunningPageNo = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
                 Exit Sub
@@ -675,7 +675,7 @@ Print_Page2:
                 bpn = 100
                 brj = 100
                 YukaKukakuHoko = 100
-                btg = 1
+                RunningPageNo = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
                 Exit Sub
@@ -693,9 +693,9 @@ Print_Page1_1:
 
             設計概要描画(e.Graphics)
             書式設定2()
-            ' bth(0) keeps the summary's page number (btg - 1) once. bth(0) lies outside the
+            ' SectionStartPage(0) keeps the summary's page number (RunningPageNo - 1) once. SectionStartPage(0) lies outside the
             ' range 1 to 30 scanned for the contents count.
-            If bth(0) = 0 Then bth(0) = btg - 1
+            If SectionStartPage(0) = 0 Then SectionStartPage(0) = RunningPageNo - 1
             設計概要本文描画(e.Graphics)
             Call 書式設定7()
             ' Sub-pages follow in a fixed order: 2 耐力壁仕様, 3 特殊壁仕様, 4 準耐力壁等, 5 地震時壁量係数. Each
@@ -736,15 +736,15 @@ Print_Page1_1:
                     bpn = 100
                     brj = 100
                     YukaKukakuHoko = 100
-                    btg = 1
+                    RunningPageNo = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
                     bqg = 0
                 ElseIf Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                     目次ページカウント = 0
                     For k = 1 To 30
-                        If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
-                            目次ページカウント = Val(bth(k))
+                        If (Val(SectionStartPage(k)) > 0) And (目次ページカウント < Val(SectionStartPage(k))) Then
+                            目次ページカウント = Val(SectionStartPage(k))
                         End If
                     Next
                     If Check性能床倍率.Checked = True Then
@@ -762,7 +762,7 @@ Print_Page1_1:
                         bpn = 100
                         brj = 100
                         YukaKukakuHoko = 100
-                        btg = 1
+                        RunningPageNo = 1
                         PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                         e.HasMorePages = False
                         bqg = 0
@@ -781,15 +781,15 @@ Print_Page1_1:
                 bpn = 100
                 brj = 100
                 YukaKukakuHoko = 100
-                btg = 1
+                RunningPageNo = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
                 bqg = 0
             ElseIf Check平面図.Checked = False And Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                 目次ページカウント = 0
                 For k = 1 To 30
-                    If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
-                        目次ページカウント = Val(bth(k))
+                    If (Val(SectionStartPage(k)) > 0) And (目次ページカウント < Val(SectionStartPage(k))) Then
+                        目次ページカウント = Val(SectionStartPage(k))
                     End If
                 Next
                 If Check性能床倍率.Checked = True Then
@@ -807,7 +807,7 @@ Print_Page1_1:
                     bpn = 100
                     brj = 100
                     YukaKukakuHoko = 100
-                    btg = 1
+                    RunningPageNo = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
                     bqg = 0
@@ -905,15 +905,15 @@ Print_Page2_1:
                         bpn = 100
                         brj = 100
                         YukaKukakuHoko = 100
-                        btg = 1
+                        RunningPageNo = 1
                         PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                         e.HasMorePages = False
                         bqg = 0
                     ElseIf Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                         目次ページカウント = 0
                         For k = 1 To 30
-                            If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
-                                目次ページカウント = Val(bth(k))
+                            If (Val(SectionStartPage(k)) > 0) And (目次ページカウント < Val(SectionStartPage(k))) Then
+                                目次ページカウント = Val(SectionStartPage(k))
                             End If
                         Next
                         If Check性能床倍率.Checked = True Then
@@ -931,7 +931,7 @@ Print_Page2_1:
                             bpn = 100
                             brj = 100
                             YukaKukakuHoko = 100
-                            btg = 1
+                            RunningPageNo = 1
                             PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                             e.HasMorePages = False
                             bqg = 0
@@ -949,15 +949,15 @@ Print_Page2_1:
                     bpn = 100
                     brj = 100
                     YukaKukakuHoko = 100
-                    btg = 1
+                    RunningPageNo = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
                     bqg = 0
                 ElseIf Check平面図.Checked = False And Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                     目次ページカウント = 0
                     For k = 1 To 30
-                        If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
-                            目次ページカウント = Val(bth(k))
+                        If (Val(SectionStartPage(k)) > 0) And (目次ページカウント < Val(SectionStartPage(k))) Then
+                            目次ページカウント = Val(SectionStartPage(k))
                         End If
                     Next
                     If Check性能床倍率.Checked = True Then
@@ -975,7 +975,7 @@ Print_Page2_1:
                         bpn = 100
                         brj = 100
                         YukaKukakuHoko = 100
-                        btg = 1
+                        RunningPageNo = 1
                         PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                         e.HasMorePages = False
                         bqg = 0
@@ -1016,15 +1016,15 @@ Print_Page2_1:
                     bpn = 100
                     brj = 100
                     YukaKukakuHoko = 100
-                    btg = 1
+                    RunningPageNo = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
                     bqg = 0
                 ElseIf Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                     目次ページカウント = 0
                     For k = 1 To 30
-                        If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
-                            目次ページカウント = Val(bth(k))
+                        If (Val(SectionStartPage(k)) > 0) And (目次ページカウント < Val(SectionStartPage(k))) Then
+                            目次ページカウント = Val(SectionStartPage(k))
                         End If
                     Next
                     If Check性能床倍率.Checked = True Then
@@ -1042,7 +1042,7 @@ Print_Page2_1:
                         bpn = 100
                         brj = 100
                         YukaKukakuHoko = 100
-                        btg = 1
+                        RunningPageNo = 1
                         PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                         e.HasMorePages = False
                         bqg = 0
@@ -1060,15 +1060,15 @@ Print_Page2_1:
                 bpn = 100
                 brj = 100
                 YukaKukakuHoko = 100
-                btg = 1
+                RunningPageNo = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
                 bqg = 0
             ElseIf Check平面図.Checked = False And Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                 目次ページカウント = 0
                 For k = 1 To 30
-                    If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
-                        目次ページカウント = Val(bth(k))
+                    If (Val(SectionStartPage(k)) > 0) And (目次ページカウント < Val(SectionStartPage(k))) Then
+                        目次ページカウント = Val(SectionStartPage(k))
                     End If
                 Next
                 If Check性能床倍率.Checked = True Then '性能表示-床倍率　チェックボックス
@@ -1086,7 +1086,7 @@ Print_Page2_1:
                     bpn = 100
                     brj = 100
                     YukaKukakuHoko = 100
-                    btg = 1
+                    RunningPageNo = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
                     bqg = 0
@@ -1131,15 +1131,15 @@ Print_Page3_1:
                     bpn = 100
                     brj = 100
                     YukaKukakuHoko = 100
-                    btg = 1
+                    RunningPageNo = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
                     bqg = 0
                 ElseIf Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                     目次ページカウント = 0
                     For k = 1 To 30
-                        If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
-                            目次ページカウント = Val(bth(k))
+                        If (Val(SectionStartPage(k)) > 0) And (目次ページカウント < Val(SectionStartPage(k))) Then
+                            目次ページカウント = Val(SectionStartPage(k))
                         End If
                     Next
                     If Check性能床倍率.Checked = True Then
@@ -1157,7 +1157,7 @@ Print_Page3_1:
                         bpn = 100
                         brj = 100
                         YukaKukakuHoko = 100
-                        btg = 1
+                        RunningPageNo = 1
                         PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                         e.HasMorePages = False
                         bqg = 0
@@ -1175,15 +1175,15 @@ Print_Page3_1:
                 bpn = 100
                 brj = 100
                 YukaKukakuHoko = 100
-                btg = 1
+                RunningPageNo = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
                 bqg = 0
             ElseIf Check平面図.Checked = False And Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                 目次ページカウント = 0
                 For k = 1 To 30
-                    If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
-                        目次ページカウント = Val(bth(k))
+                    If (Val(SectionStartPage(k)) > 0) And (目次ページカウント < Val(SectionStartPage(k))) Then
+                        目次ページカウント = Val(SectionStartPage(k))
                     End If
                 Next
                 If Check性能床倍率.Checked = True Then
@@ -1201,7 +1201,7 @@ Print_Page3_1:
                     bpn = 100
                     brj = 100
                     YukaKukakuHoko = 100
-                    btg = 1
+                    RunningPageNo = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
                     bqg = 0
@@ -1241,15 +1241,15 @@ Print_Page4_1:
                     bpn = 100
                     brj = 100
                     YukaKukakuHoko = 100
-                    btg = 1
+                    RunningPageNo = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
                     bqg = 0
                 ElseIf Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                     目次ページカウント = 0
                     For k = 1 To 30
-                        If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
-                            目次ページカウント = Val(bth(k))
+                        If (Val(SectionStartPage(k)) > 0) And (目次ページカウント < Val(SectionStartPage(k))) Then
+                            目次ページカウント = Val(SectionStartPage(k))
                         End If
                     Next
                     If Check性能床倍率.Checked = True Then
@@ -1267,7 +1267,7 @@ Print_Page4_1:
                         bpn = 100
                         brj = 100
                         YukaKukakuHoko = 100
-                        btg = 1
+                        RunningPageNo = 1
                         PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                         e.HasMorePages = False
                         bqg = 0
@@ -1285,15 +1285,15 @@ Print_Page4_1:
                 bpn = 100
                 brj = 100
                 YukaKukakuHoko = 100
-                btg = 1
+                RunningPageNo = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
                 bqg = 0
             ElseIf Check平面図.Checked = False And Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                 目次ページカウント = 0
                 For k = 1 To 30
-                    If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
-                        目次ページカウント = Val(bth(k))
+                    If (Val(SectionStartPage(k)) > 0) And (目次ページカウント < Val(SectionStartPage(k))) Then
+                        目次ページカウント = Val(SectionStartPage(k))
                     End If
                 Next
                 If Check性能床倍率.Checked = True Then '性能表示-床倍率　チェックボックス
@@ -1311,7 +1311,7 @@ Print_Page4_1:
                     bpn = 100
                     brj = 100
                     YukaKukakuHoko = 100
-                    btg = 1
+                    RunningPageNo = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
                     bqg = 0
@@ -1363,15 +1363,15 @@ Print_Page5_1:
                     bpn = 100
                     brj = 100
                     YukaKukakuHoko = 100
-                    btg = 1
+                    RunningPageNo = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
                     bqg = 0
                 ElseIf Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                     目次ページカウント = 0
                     For k = 1 To 30
-                        If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
-                            目次ページカウント = Val(bth(k))
+                        If (Val(SectionStartPage(k)) > 0) And (目次ページカウント < Val(SectionStartPage(k))) Then
+                            目次ページカウント = Val(SectionStartPage(k))
                         End If
                     Next
                     If Check性能床倍率.Checked = True Then
@@ -1389,7 +1389,7 @@ Print_Page5_1:
                         bpn = 100
                         brj = 100
                         YukaKukakuHoko = 100
-                        btg = 1
+                        RunningPageNo = 1
                         PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                         e.HasMorePages = False
                         bqg = 0
@@ -1409,15 +1409,15 @@ Print_Page5_1:
                 bpn = 100
                 brj = 100
                 YukaKukakuHoko = 100
-                btg = 1
+                RunningPageNo = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
                 bqg = 0
             ElseIf Check平面図.Checked = False And Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                 目次ページカウント = 0
                 For k = 1 To 30
-                    If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
-                        目次ページカウント = Val(bth(k))
+                    If (Val(SectionStartPage(k)) > 0) And (目次ページカウント < Val(SectionStartPage(k))) Then
+                        目次ページカウント = Val(SectionStartPage(k))
                     End If
                 Next
                 If Check性能床倍率.Checked = True Then
@@ -1435,7 +1435,7 @@ Print_Page5_1:
                     bpn = 100
                     brj = 100
                     YukaKukakuHoko = 100
-                    btg = 1
+                    RunningPageNo = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
                     bqg = 0
@@ -1454,8 +1454,8 @@ Print_Page5_1:
             End If
 
             平面図見出し描画(e.Graphics)
-            If bth(1) = 0 Then
-                bth(1) = btg - 1
+            If SectionStartPage(1) = 0 Then
+                SectionStartPage(1) = RunningPageNo - 1
             End If
             図要素描画13(e.Graphics)
             図要素描画03(e.Graphics)
@@ -1472,12 +1472,12 @@ Print_Page5_1:
             図要素描画12(e.Graphics)
             書式設定1()
             ' After the last floor, the follow-on plan pages are tried in order: B1
-            ' (KeisanHoho 11 or 12 with bul), then 3 壁率比, 4 床面積 and 5 柱負担面積. Each later
+            ' (KeisanHoho 11 or 12 with 準耐力壁有Flg), then 3 壁率比, 4 床面積 and 5 柱負担面積. Each later
             ' label checks only the ones after it, so a new page type must be added to every
             ' earlier chain.
             If bpn = Kaidate + 1 Then
                 bpn = 1
-                If (KeisanHoho = 11 Or KeisanHoho = 12) And bul = True Then
+                If (KeisanHoho = 11 Or KeisanHoho = 12) And 準耐力壁有Flg = True Then
                     bpk = 1
                     印刷順4_1 = 2
                     e.HasMorePages = True  'ページあまりあり
@@ -1509,15 +1509,15 @@ Print_Page5_1:
                     bpn = 100
                     brj = 100
                     YukaKukakuHoko = 100
-                    btg = 1
+                    RunningPageNo = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
                     bqg = 0
                 ElseIf Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                     目次ページカウント = 0
                     For k = 1 To 30
-                        If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
-                            目次ページカウント = Val(bth(k))
+                        If (Val(SectionStartPage(k)) > 0) And (目次ページカウント < Val(SectionStartPage(k))) Then
+                            目次ページカウント = Val(SectionStartPage(k))
                         End If
                     Next
                     If Check性能床倍率.Checked = True Then
@@ -1535,7 +1535,7 @@ Print_Page5_1:
                         bpn = 100
                         brj = 100
                         YukaKukakuHoko = 100
-                        btg = 1
+                        RunningPageNo = 1
                         PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                         e.HasMorePages = False
                         bqg = 0
@@ -1602,15 +1602,15 @@ Print_Page5_1:
                     bpn = 100
                     brj = 100
                     YukaKukakuHoko = 100
-                    btg = 1
+                    RunningPageNo = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
                     bqg = 0
                 ElseIf Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                     目次ページカウント = 0
                     For k = 1 To 30
-                        If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
-                            目次ページカウント = Val(bth(k))
+                        If (Val(SectionStartPage(k)) > 0) And (目次ページカウント < Val(SectionStartPage(k))) Then
+                            目次ページカウント = Val(SectionStartPage(k))
                         End If
                     Next
                     If Check性能床倍率.Checked = True Then
@@ -1628,7 +1628,7 @@ Print_Page5_1:
                         bpn = 100
                         brj = 100
                         YukaKukakuHoko = 100
-                        btg = 1
+                        RunningPageNo = 1
                         PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                         e.HasMorePages = False
                         bqg = 0
@@ -1688,15 +1688,15 @@ Print_Page5_1:
                         bpn = 100
                         brj = 100
                         YukaKukakuHoko = 100
-                        btg = 1
+                        RunningPageNo = 1
                         PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                         e.HasMorePages = False
                         bqg = 0
                     ElseIf Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                         目次ページカウント = 0
                         For k = 1 To 30
-                            If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
-                                目次ページカウント = Val(bth(k))
+                            If (Val(SectionStartPage(k)) > 0) And (目次ページカウント < Val(SectionStartPage(k))) Then
+                                目次ページカウント = Val(SectionStartPage(k))
                             End If
                         Next
                         If Check性能床倍率.Checked = True Then
@@ -1714,7 +1714,7 @@ Print_Page5_1:
                             bpn = 100
                             brj = 100
                             YukaKukakuHoko = 100
-                            btg = 1
+                            RunningPageNo = 1
                             PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                             e.HasMorePages = False
                             bqg = 0
@@ -1796,15 +1796,15 @@ Print_Page5_1:
                         bpn = 100
                         brj = 100
                         YukaKukakuHoko = 100
-                        btg = 1
+                        RunningPageNo = 1
                         PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                         e.HasMorePages = False
                         bqg = 0
                     ElseIf Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                         目次ページカウント = 0
                         For k = 1 To 30
-                            If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
-                                目次ページカウント = Val(bth(k))
+                            If (Val(SectionStartPage(k)) > 0) And (目次ページカウント < Val(SectionStartPage(k))) Then
+                                目次ページカウント = Val(SectionStartPage(k))
                             End If
                         Next
                         If Check性能床倍率.Checked = True Then
@@ -1822,7 +1822,7 @@ Print_Page5_1:
                             bpn = 100
                             brj = 100
                             YukaKukakuHoko = 100
-                            btg = 1
+                            RunningPageNo = 1
                             PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                             e.HasMorePages = False
                             bqg = 0
@@ -1879,7 +1879,7 @@ Print_Page5_1:
                     bpn = 100
                     brj = 100
                     YukaKukakuHoko = 100
-                    btg = 1
+                    RunningPageNo = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
                     bqg = 0
@@ -1888,8 +1888,8 @@ Print_Page5_1:
                 If Check立面図.Checked = False And Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                     目次ページカウント = 0
                     For k = 1 To 30
-                        If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
-                            目次ページカウント = Val(bth(k))
+                        If (Val(SectionStartPage(k)) > 0) And (目次ページカウント < Val(SectionStartPage(k))) Then
+                            目次ページカウント = Val(SectionStartPage(k))
                         End If
                     Next
                     If Check性能床倍率.Checked = True Then
@@ -1908,7 +1908,7 @@ Print_Page5_1:
                     bpn = 100
                     brj = 100
                     YukaKukakuHoko = 100
-                    btg = 1
+                    RunningPageNo = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
                     bqg = 0
@@ -1931,19 +1931,19 @@ Print_Page5_1:
             End If
 
             ' Radio簡易計算 on maincad picks the heading, format and drawing variant. Both
-            ' variants record bth(2) the same way.
+            ' variants record SectionStartPage(2) the same way.
             If My.Forms.maincad.Radio簡易計算.Checked = True Then '簡易計算ボタンチェック
                 立面図見出し描画1(e.Graphics)
                 書式設定4()
-                If bth(2) = 0 Then
-                    bth(2) = btg - 1
+                If SectionStartPage(2) = 0 Then
+                    SectionStartPage(2) = RunningPageNo - 1
                 End If
                 立面図描画1(e.Graphics)
             Else
                 立面図見出し描画1(e.Graphics)
                 書式設定6()
-                If bth(2) = 0 Then
-                    bth(2) = btg - 1
+                If SectionStartPage(2) = 0 Then
+                    SectionStartPage(2) = RunningPageNo - 1
                 End If
                 立面図描画2(e.Graphics)
             End If
@@ -1955,7 +1955,7 @@ Print_Page5_1:
                 bpn = 100
                 brj = 100
                 YukaKukakuHoko = 100
-                btg = 1
+                RunningPageNo = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
                 bqg = 0
@@ -1964,8 +1964,8 @@ Print_Page5_1:
             If Check壁量計算.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                 目次ページカウント = 0
                 For k = 1 To 30
-                    If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
-                        目次ページカウント = Val(bth(k))
+                    If (Val(SectionStartPage(k)) > 0) And (目次ページカウント < Val(SectionStartPage(k))) Then
+                        目次ページカウント = Val(SectionStartPage(k))
                     End If
                 Next
                 If Check性能床倍率.Checked = True Then
@@ -1984,7 +1984,7 @@ Print_Page5_1:
                 bpn = 100
                 brj = 100
                 YukaKukakuHoko = 100
-                btg = 1
+                RunningPageNo = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
                 bqg = 0
@@ -2004,10 +2004,10 @@ Print_Page5_1:
             書式設定1()
             壁量計算見出し描画(e.Graphics)
             書式設定2()
-            ' A section's page number goes into bth only on its first page, while the slot is
-            ' still 0, as btg - 1. These values are what the contents count scans.
-            If bth(3) = 0 Then
-                bth(3) = btg - 1
+            ' A section's page number goes into SectionStartPage only on its first page, while the slot is
+            ' still 0, as RunningPageNo - 1. These values are what the contents count scans.
+            If SectionStartPage(3) = 0 Then
+                SectionStartPage(3) = RunningPageNo - 1
             End If
             壁量計算X描画(e.Graphics)
             ' After the X pages of all floors, 印刷順4_1 = 2 starts the Y pages from floor 1.
@@ -2142,8 +2142,8 @@ Print_Page5_1:
 
             壁量計算見出し描画(e.Graphics)
             書式設定11()
-            If bth(21) = 0 Then
-                bth(21) = btg - 1
+            If SectionStartPage(21) = 0 Then
+                SectionStartPage(21) = RunningPageNo - 1
             End If
             書式設定8()
             If bpk = 1 Then
@@ -2167,7 +2167,7 @@ Print_Page5_1:
                 bpn = 100
                 brj = 100
                 YukaKukakuHoko = 100
-                btg = 1
+                RunningPageNo = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
                 bqg = 0
@@ -2176,8 +2176,8 @@ Print_Page5_1:
             If Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check壁量係数計算.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                 目次ページカウント = 0
                 For k = 1 To 30
-                    If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
-                        目次ページカウント = Val(bth(k))
+                    If (Val(SectionStartPage(k)) > 0) And (目次ページカウント < Val(SectionStartPage(k))) Then
+                        目次ページカウント = Val(SectionStartPage(k))
                     End If
                 Next
                 If Check性能床倍率.Checked = True Then
@@ -2196,7 +2196,7 @@ Print_Page5_1:
                 bpn = 100
                 brj = 100
                 YukaKukakuHoko = 100
-                btg = 1
+                RunningPageNo = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
                 bqg = 0
@@ -2215,8 +2215,8 @@ Print_Page5_1:
             End If
 
             計算書見出し描画(e.Graphics)
-            If bth(25) = 0 Then
-                bth(25) = btg - 1
+            If SectionStartPage(25) = 0 Then
+                SectionStartPage(25) = RunningPageNo - 1
             End If
             If 印刷順4_1 = 1 Then
                 壁量係数計算描画1(e.Graphics)
@@ -2245,7 +2245,7 @@ Print_Page5_1:
                 bpn = 100
                 brj = 100
                 YukaKukakuHoko = 100
-                btg = 1
+                RunningPageNo = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
                 bqg = 0
@@ -2254,8 +2254,8 @@ Print_Page5_1:
             If Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check柱の小径.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                 目次ページカウント = 0
                 For k = 1 To 30
-                    If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
-                        目次ページカウント = Val(bth(k))
+                    If (Val(SectionStartPage(k)) > 0) And (目次ページカウント < Val(SectionStartPage(k))) Then
+                        目次ページカウント = Val(SectionStartPage(k))
                     End If
                 Next
                 If Check性能床倍率.Checked = True Then
@@ -2274,7 +2274,7 @@ Print_Page5_1:
                 bpn = 100
                 brj = 100
                 YukaKukakuHoko = 100
-                btg = 1
+                RunningPageNo = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
                 bqg = 0
@@ -2292,8 +2292,8 @@ Print_Page5_1:
             End If
 
             計算書見出し描画(e.Graphics)
-            If bth(26) = 0 Then
-                bth(26) = btg - 1
+            If SectionStartPage(26) = 0 Then
+                SectionStartPage(26) = RunningPageNo - 1
             End If
             ' Up to three pages. Page 1 picks 柱小径描画1 or 2 by Radio建物重量1, page 2 draws 柱小径描画3,
             ' and page 3 (柱小径描画4) appears only when 柱負担5印刷 is ticked.
@@ -2327,7 +2327,7 @@ Print_Page5_1:
                 bpn = 100
                 brj = 100
                 YukaKukakuHoko = 100
-                btg = 1
+                RunningPageNo = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
                 bqg = 0
@@ -2336,8 +2336,8 @@ Print_Page5_1:
             If Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                 目次ページカウント = 0
                 For k = 1 To 30
-                    If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
-                        目次ページカウント = Val(bth(k))
+                    If (Val(SectionStartPage(k)) > 0) And (目次ページカウント < Val(SectionStartPage(k))) Then
+                        目次ページカウント = Val(SectionStartPage(k))
                     End If
                 Next
                 If Check性能床倍率.Checked = True Then
@@ -2356,7 +2356,7 @@ Print_Page5_1:
                 bpn = 100
                 brj = 100
                 YukaKukakuHoko = 100
-                btg = 1
+                RunningPageNo = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
                 bqg = 0
@@ -2375,8 +2375,8 @@ Print_Page5_1:
 
             軸組図X見出し描画(e.Graphics)
             書式設定4()
-            If bth(4) = 0 Then
-                bth(4) = btg - 1
+            If SectionStartPage(4) = 0 Then
+                SectionStartPage(4) = RunningPageNo - 1
             End If
             ' Each pass draws one frame line. JikuHyoji = 1 is set before the shared 軸組図
             ' routines and tested again below.
@@ -2393,20 +2393,20 @@ Print_Page5_1:
                 ' The entries counted in KenkokuSetugoCount are drawn at most 25 per page.
                 ' With the flag at 0 and fewer than 26, all are drawn from index 0. At 26 or
                 ' more, the first pass limits the count to 25 and sets bqg to 1.
-                ' The next pass restores the full count with bqi = 25 and clears
+                ' The next pass restores the full count with SplitTableColumnOffset = 25 and clears
                 ' the flag. Example: 40 entries give count 25 and seq 0, then count 40 and seq
                 ' 25. These branches cover counts below 51 only.
                 If KENKOKU_SETUGO_COUNT < 26 And bqg = 0 Then
                     KenkokuSetugoCount = KENKOKU_SETUGO_COUNT
-                    bqi = 0
+                    SplitTableColumnOffset = 0
                     KENKOKU_SETUGO_FLG = True
                 ElseIf KENKOKU_SETUGO_COUNT >= 26 And bqg = 0 Then
                     KenkokuSetugoCount = 25
-                    bqi = 0
+                    SplitTableColumnOffset = 0
                     bqg = 1
                 ElseIf KENKOKU_SETUGO_COUNT >= 26 And KENKOKU_SETUGO_COUNT < 51 And bqg = 1 Then
                     KenkokuSetugoCount = KENKOKU_SETUGO_COUNT
-                    bqi = 25
+                    SplitTableColumnOffset = 25
                     KENKOKU_SETUGO_FLG = True
                     bqg = 0
                 End If
@@ -2455,16 +2455,16 @@ Print_Page5_1:
                 bpn = 1
                 Exit Do
 軸組Ｘ改ページ:
-                ' With brk = 0, a list still split (flag 1) ends the page here. The next
-                ' call redraws the same frame line with the second part. With brk = 1, the
+                ' With 縮小印刷Flg = 0, a list still split (flag 1) ends the page here. The next
+                ' call redraws the same frame line with the second part. With 縮小印刷Flg = 1, the
                 ' loop runs a second time on this page, brj 1 then 2, and brj goes back to 1
                 ' before leaving. Two drawings then share one page.
-                If brk = 0 And bqg = 1 Then
+                If 縮小印刷Flg = 0 And bqg = 1 Then
                     e.HasMorePages = True  'ページあまりあり
                     Exit Sub
                 End If
                 ' Any brj other than 1 or 2 leaves the loop after a single drawing.
-                If brk = 1 Then
+                If 縮小印刷Flg = 1 Then
                     If brj = 2 Then
                         brj = 1
                         Exit Do
@@ -2494,15 +2494,15 @@ Print_Page5_1:
                 bpn = 100
                 brj = 100
                 YukaKukakuHoko = 100
-                btg = 1
+                RunningPageNo = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
                 bqg = 0
             ElseIf Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                 目次ページカウント = 0
                 For k = 1 To 30
-                    If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
-                        目次ページカウント = Val(bth(k))
+                    If (Val(SectionStartPage(k)) > 0) And (目次ページカウント < Val(SectionStartPage(k))) Then
+                        目次ページカウント = Val(SectionStartPage(k))
                     End If
                 Next
                 If Check性能床倍率.Checked = True Then
@@ -2520,7 +2520,7 @@ Print_Page5_1:
                     bpn = 100
                     brj = 100
                     YukaKukakuHoko = 100
-                    btg = 1
+                    RunningPageNo = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
                     bqg = 0
@@ -2557,8 +2557,8 @@ Print_Page5_1:
 
             軸組図X見出し描画(e.Graphics)
             書式設定6()
-            If bth(5) = 0 Then
-                bth(5) = btg - 1
+            If SectionStartPage(5) = 0 Then
+                SectionStartPage(5) = RunningPageNo - 1
             End If
             ' JikuHyoji = 2 is set before the shared 軸組図 routines and tested again below.
             Do
@@ -2574,15 +2574,15 @@ Print_Page5_1:
                 ' The same 25-per-page split as in the X section.
                 If KENKOKU_SETUGO_COUNT < 26 And bqg = 0 Then
                     KenkokuSetugoCount = KENKOKU_SETUGO_COUNT
-                    bqi = 0
+                    SplitTableColumnOffset = 0
                     KENKOKU_SETUGO_FLG = True
                 ElseIf KENKOKU_SETUGO_COUNT >= 26 And bqg = 0 Then
                     KenkokuSetugoCount = 25
-                    bqi = 0
+                    SplitTableColumnOffset = 0
                     bqg = 1
                 ElseIf KENKOKU_SETUGO_COUNT >= 26 And KENKOKU_SETUGO_COUNT < 51 And bqg = 1 Then
                     KenkokuSetugoCount = KENKOKU_SETUGO_COUNT
-                    bqi = 25
+                    SplitTableColumnOffset = 25
                     KENKOKU_SETUGO_FLG = True
                     bqg = 0
                 End If
@@ -2624,11 +2624,11 @@ Print_Page5_1:
                 Exit Do
 軸組Ｙ改ページ:
                 ' The same page-break rule as in the X section.
-                If brk = 0 And bqg = 1 Then
+                If 縮小印刷Flg = 0 And bqg = 1 Then
                     e.HasMorePages = True  'ページあまりあり
                     Exit Sub
                 End If
-                If brk = 1 Then
+                If 縮小印刷Flg = 1 Then
                     If brj = 2 Then
                         brj = 1
                         Exit Do
@@ -2654,15 +2654,15 @@ Print_Page5_1:
                 bpn = 100
                 brj = 100
                 YukaKukakuHoko = 100
-                btg = 1
+                RunningPageNo = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
                 bqg = 0
             ElseIf Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                 目次ページカウント = 0
                 For k = 1 To 30
-                    If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
-                        目次ページカウント = Val(bth(k))
+                    If (Val(SectionStartPage(k)) > 0) And (目次ページカウント < Val(SectionStartPage(k))) Then
+                        目次ページカウント = Val(SectionStartPage(k))
                     End If
                 Next
                 If Check性能床倍率.Checked = True Then
@@ -2680,7 +2680,7 @@ Print_Page5_1:
                     bpn = 100
                     brj = 100
                     YukaKukakuHoko = 100
-                    btg = 1
+                    RunningPageNo = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
                     bqg = 0
@@ -2718,8 +2718,8 @@ Print_Page5_1:
             If 印刷順4_1 = 1 Then
                 軸組図斜め見出し描画1(e.Graphics)
                 書式設定2()
-                If bth(20) = 0 Then
-                    bth(20) = btg - 1
+                If SectionStartPage(20) = 0 Then
+                    SectionStartPage(20) = RunningPageNo - 1
                 End If
                 図要素描画18(e.Graphics)
                 図要素描画03(e.Graphics)
@@ -2753,15 +2753,15 @@ Print_Page5_1:
                 KENKOKU_SETUGO_COUNT = CInt(KenkokuSetugoCount)
                 If KENKOKU_SETUGO_COUNT < 26 And bqg = 0 Then
                     KenkokuSetugoCount = KENKOKU_SETUGO_COUNT
-                    bqi = 0
+                    SplitTableColumnOffset = 0
                     KENKOKU_SETUGO_FLG = True
                 ElseIf KENKOKU_SETUGO_COUNT >= 26 And bqg = 0 Then
                     KenkokuSetugoCount = 25
-                    bqi = 0
+                    SplitTableColumnOffset = 0
                     bqg = 1
                 ElseIf KENKOKU_SETUGO_COUNT >= 26 And KENKOKU_SETUGO_COUNT < 51 And bqg = 1 Then
                     KenkokuSetugoCount = KENKOKU_SETUGO_COUNT
-                    bqi = 25
+                    SplitTableColumnOffset = 25
                     KENKOKU_SETUGO_FLG = True
                     bqg = 0
                 End If
@@ -2797,13 +2797,13 @@ Print_Page5_1:
                     Exit Do
                 End If
 軸組斜め改ページ:
-                ' With brk = 1, the loop draws a second frame on the same page at brj 2,
+                ' With 縮小印刷Flg = 1, the loop draws a second frame on the same page at brj 2,
                 ' then returns brj to 1.
-                If brk = 1 And brj = 2 Then
+                If 縮小印刷Flg = 1 And brj = 2 Then
                     brj = 1
                     Exit Do
                 End If
-                If brk = 1 And brj = 1 Then
+                If 縮小印刷Flg = 1 And brj = 1 Then
                     brj = 2
                 Else
                     Exit Do
@@ -2822,15 +2822,15 @@ Print_Page5_1:
                 bpn = 100
                 brj = 100
                 YukaKukakuHoko = 100
-                btg = 1
+                RunningPageNo = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
                 bqg = 0
             ElseIf CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                 目次ページカウント = 0
                 For k = 1 To 30
-                    If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
-                        目次ページカウント = Val(bth(k))
+                    If (Val(SectionStartPage(k)) > 0) And (目次ページカウント < Val(SectionStartPage(k))) Then
+                        目次ページカウント = Val(SectionStartPage(k))
                     End If
                 Next
                 If Check性能床倍率.Checked = True Then
@@ -2848,7 +2848,7 @@ Print_Page5_1:
                     bpn = 100
                     brj = 100
                     YukaKukakuHoko = 100
-                    btg = 1
+                    RunningPageNo = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
                     bqg = 0
@@ -2872,8 +2872,8 @@ N値計算印刷:
 
             N値計算見出し描画(e.Graphics)
             書式設定12()
-            If bth(6) = 0 Then
-                bth(6) = btg - 1
+            If SectionStartPage(6) = 0 Then
+                SectionStartPage(6) = RunningPageNo - 1
             End If
             書式設定7()
             N値計算描画(e.Graphics)
@@ -2898,15 +2898,15 @@ N値計算印刷:
                     bpn = 100
                     brj = 100
                     YukaKukakuHoko = 100
-                    btg = 1
+                    RunningPageNo = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
                     bqg = 0
                 ElseIf Check補足説明.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                     目次ページカウント = 0
                     For k = 1 To 30
-                        If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
-                            目次ページカウント = Val(bth(k))
+                        If (Val(SectionStartPage(k)) > 0) And (目次ページカウント < Val(SectionStartPage(k))) Then
+                            目次ページカウント = Val(SectionStartPage(k))
                         End If
                     Next
                     If Check性能床倍率.Checked = True Then
@@ -2924,7 +2924,7 @@ N値計算印刷:
                         bpn = 100
                         brj = 100
                         YukaKukakuHoko = 100
-                        btg = 1
+                        RunningPageNo = 1
                         PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                         e.HasMorePages = False
                         bqg = 0
@@ -2950,10 +2950,10 @@ N値計算印刷:
             書式設定7()
             金物平面図見出し描画(e.Graphics)
             書式設定11()
-            ' bth(6) is shared with the N値 table, so when both are printed it keeps the table's
+            ' SectionStartPage(6) is shared with the N値 table, so when both are printed it keeps the table's
             ' page.
-            If bth(6) = 0 Then
-                bth(6) = btg - 1
+            If SectionStartPage(6) = 0 Then
+                SectionStartPage(6) = RunningPageNo - 1
             End If
             bph = 1
             金物描画Chk = True
@@ -2978,7 +2978,7 @@ N値計算印刷:
                     bpn = 100
                     brj = 100
                     YukaKukakuHoko = 100
-                    btg = 1
+                    RunningPageNo = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
                     bqg = 0
@@ -2987,8 +2987,8 @@ N値計算印刷:
                 If Check補足説明.Checked = False And Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                     目次ページカウント = 0
                     For k = 1 To 30
-                        If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
-                            目次ページカウント = Val(bth(k))
+                        If (Val(SectionStartPage(k)) > 0) And (目次ページカウント < Val(SectionStartPage(k))) Then
+                            目次ページカウント = Val(SectionStartPage(k))
                         End If
                     Next
                     If Check性能床倍率.Checked = True Then
@@ -3007,7 +3007,7 @@ N値計算印刷:
                     bpn = 100
                     brj = 100
                     YukaKukakuHoko = 100
-                    btg = 1
+                    RunningPageNo = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
                     bqg = 0
@@ -3030,8 +3030,8 @@ N値計算印刷:
             End If
             補足説明見出し描画(e.Graphics)
             書式設定4()
-            If bth(7) = 0 Then
-                bth(7) = btg - 1
+            If SectionStartPage(7) = 0 Then
+                SectionStartPage(7) = RunningPageNo - 1
             End If
             補足説明描画(e.Graphics)
 
@@ -3043,7 +3043,7 @@ N値計算印刷:
                 bpn = 100
                 brj = 100
                 YukaKukakuHoko = 100
-                btg = 1
+                RunningPageNo = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
                 bqg = 0
@@ -3052,8 +3052,8 @@ N値計算印刷:
             If Check性能水平構面.Checked = False And Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                 目次ページカウント = 0
                 For k = 1 To 30
-                    If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
-                        目次ページカウント = Val(bth(k))
+                    If (Val(SectionStartPage(k)) > 0) And (目次ページカウント < Val(SectionStartPage(k))) Then
+                        目次ページカウント = Val(SectionStartPage(k))
                     End If
                 Next
                 If Check性能床倍率.Checked = True Then
@@ -3072,7 +3072,7 @@ N値計算印刷:
                 bpn = 100
                 brj = 100
                 YukaKukakuHoko = 100
-                btg = 1
+                RunningPageNo = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
                 bqg = 0
@@ -3090,10 +3090,10 @@ N値計算印刷:
 
             Call 水平構面見出し描画(e.Graphics)
             Call 書式設定2()
-            If bth(10) = 0 Then
-                bth(10) = btg - 1
+            If SectionStartPage(10) = 0 Then
+                SectionStartPage(10) = RunningPageNo - 1
             End If
-            ' Draws one floor per pass. With brk = 1, the next floor is drawn on the same
+            ' Draws one floor per pass. With 縮小印刷Flg = 1, the next floor is drawn on the same
             ' page at brj 2. Example: Kaidate = 1 then puts both floors on one page; without
             ' the flag, each floor takes a page.
             Do
@@ -3122,7 +3122,7 @@ N値計算印刷:
                         bpn = 100
                         brj = 100
                         YukaKukakuHoko = 100
-                        btg = 1
+                        RunningPageNo = 1
                         PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                         e.HasMorePages = False
                         bqg = 0
@@ -3131,8 +3131,8 @@ N値計算印刷:
                     If Check性能床区画.Checked = False And Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                         目次ページカウント = 0
                         For k = 1 To 30
-                            If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
-                                目次ページカウント = Val(bth(k))
+                            If (Val(SectionStartPage(k)) > 0) And (目次ページカウント < Val(SectionStartPage(k))) Then
+                                目次ページカウント = Val(SectionStartPage(k))
                             End If
                         Next
                         If Check性能床倍率.Checked = True Then
@@ -3151,7 +3151,7 @@ N値計算印刷:
                         bpn = 100
                         brj = 100
                         YukaKukakuHoko = 100
-                        btg = 1
+                        RunningPageNo = 1
                         PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                         e.HasMorePages = False
                         bqg = 0
@@ -3162,7 +3162,7 @@ N値計算印刷:
                     Exit Sub
                 End If
                 bpn = bpn + 1
-                If brk = 1 And brj = 1 Then
+                If 縮小印刷Flg = 1 And brj = 1 Then
                     brj = 2
                 Else
                     Exit Do
@@ -3179,11 +3179,11 @@ N値計算印刷:
 
             Call 床区画見出し描画(e.Graphics)
             Call 書式設定13()
-            If bth(11) = 0 Then
-                bth(11) = btg - 1
+            If SectionStartPage(11) = 0 Then
+                SectionStartPage(11) = RunningPageNo - 1
             End If
             ' Each floor is drawn for YukaKukakuHoko 1 and 2, and brj takes that value for the
-            ' shared drawing calls. With brk = 1 both go on one page (Continue Do).
+            ' shared drawing calls. With 縮小印刷Flg = 1 both go on one page (Continue Do).
             ' Otherwise direction 1 ends the page and the next call draws direction 2.
             ' Example: starting at 1 with Kaidate = 1 and no flag gives four pages.
             Do
@@ -3202,7 +3202,7 @@ N値計算印刷:
                 bta = False
                 If YukaKukakuHoko = 1 Then
                     YukaKukakuHoko = 2
-                    If brk = 1 Then
+                    If 縮小印刷Flg = 1 Then
                         Continue Do
                     End If
                     e.HasMorePages = True  'ページあまりあり
@@ -3224,7 +3224,7 @@ N値計算印刷:
                     bpn = 100
                     brj = 100
                     YukaKukakuHoko = 100
-                    btg = 1
+                    RunningPageNo = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
                     bqg = 0
@@ -3233,8 +3233,8 @@ N値計算印刷:
                 If Check性能水平構面仕様.Checked = False And Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                     目次ページカウント = 0
                     For k = 1 To 30
-                        If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
-                            目次ページカウント = Val(bth(k))
+                        If (Val(SectionStartPage(k)) > 0) And (目次ページカウント < Val(SectionStartPage(k))) Then
+                            目次ページカウント = Val(SectionStartPage(k))
                         End If
                     Next
                     If Check性能床倍率.Checked = True Then
@@ -3253,7 +3253,7 @@ N値計算印刷:
                     bpn = 100
                     brj = 100
                     YukaKukakuHoko = 100
-                    btg = 1
+                    RunningPageNo = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
                     bqg = 0
@@ -3275,8 +3275,8 @@ N値計算印刷:
 
             水平構面仕様見出し描画(e.Graphics)
             書式設定13()
-            If bth(14) = 0 Then
-                bth(14) = btg - 1
+            If SectionStartPage(14) = 0 Then
+                SectionStartPage(14) = RunningPageNo - 1
             End If
             水平構面仕様描画(e.Graphics)
             If Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
@@ -3287,7 +3287,7 @@ N値計算印刷:
                 bpn = 100
                 brj = 100
                 YukaKukakuHoko = 100
-                btg = 1
+                RunningPageNo = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
                 bqg = 0
@@ -3296,8 +3296,8 @@ N値計算印刷:
             If Check性能耐力壁線.Checked = False And Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                 目次ページカウント = 0
                 For k = 1 To 30
-                    If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
-                        目次ページカウント = Val(bth(k))
+                    If (Val(SectionStartPage(k)) > 0) And (目次ページカウント < Val(SectionStartPage(k))) Then
+                        目次ページカウント = Val(SectionStartPage(k))
                     End If
                 Next
                 If Check性能床倍率.Checked = True Then
@@ -3316,7 +3316,7 @@ N値計算印刷:
                 bpn = 100
                 brj = 100
                 YukaKukakuHoko = 100
-                btg = 1
+                RunningPageNo = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
                 bqg = 0
@@ -3337,8 +3337,8 @@ N値計算印刷:
             If Kaidate = 0 Then
                 耐力壁線見出し描画1(e.Graphics)
                 書式設定12()
-                If bth(15) = 0 Then
-                    bth(15) = btg - 1
+                If SectionStartPage(15) = 0 Then
+                    SectionStartPage(15) = RunningPageNo - 1
                 End If
                 耐力壁線描画(e.Graphics)
                 If Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
@@ -3349,7 +3349,7 @@ N値計算印刷:
                     bpn = 100
                     brj = 100
                     YukaKukakuHoko = 100
-                    btg = 1
+                    RunningPageNo = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
                     bqg = 0
@@ -3358,8 +3358,8 @@ N値計算印刷:
                 If Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                     目次ページカウント = 0
                     For k = 1 To 30
-                        If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
-                            目次ページカウント = Val(bth(k))
+                        If (Val(SectionStartPage(k)) > 0) And (目次ページカウント < Val(SectionStartPage(k))) Then
+                            目次ページカウント = Val(SectionStartPage(k))
                         End If
                     Next
                     If Check性能床倍率.Checked = True Then
@@ -3378,7 +3378,7 @@ N値計算印刷:
                     bpn = 100
                     brj = 100
                     YukaKukakuHoko = 100
-                    btg = 1
+                    RunningPageNo = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
                     bqg = 0
@@ -3395,8 +3395,8 @@ N値計算印刷:
             If (KabeSenCount2X + KabeSenCount2Y + KabeSenCount1X + KabeSenCount1Y) * 6 + 78 <= 270 Then
                 耐力壁線見出し描画1(e.Graphics)
                 書式設定12()
-                If bth(15) = 0 Then
-                    bth(15) = btg - 1
+                If SectionStartPage(15) = 0 Then
+                    SectionStartPage(15) = RunningPageNo - 1
                 End If
                 耐力壁線一覧描画(e.Graphics)
                 耐力壁線描画(e.Graphics)
@@ -3408,15 +3408,15 @@ N値計算印刷:
                     bpn = 100
                     brj = 100
                     YukaKukakuHoko = 100
-                    btg = 1
+                    RunningPageNo = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
                     bqg = 0
                 ElseIf Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                     目次ページカウント = 0
                     For k = 1 To 30
-                        If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
-                            目次ページカウント = Val(bth(k))
+                        If (Val(SectionStartPage(k)) > 0) And (目次ページカウント < Val(SectionStartPage(k))) Then
+                            目次ページカウント = Val(SectionStartPage(k))
                         End If
                     Next
                     If Check性能床倍率.Checked = True Then
@@ -3434,7 +3434,7 @@ N値計算印刷:
                         bpn = 100
                         brj = 100
                         YukaKukakuHoko = 100
-                        btg = 1
+                        RunningPageNo = 1
                         PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                         e.HasMorePages = False
                         bqg = 0
@@ -3446,8 +3446,8 @@ N値計算印刷:
             ElseIf bpk = 1 Then
                 耐力壁線見出し描画1(e.Graphics)
                 書式設定11()
-                If bth(15) = 0 Then
-                    bth(15) = btg - 1
+                If SectionStartPage(15) = 0 Then
+                    SectionStartPage(15) = RunningPageNo - 1
                 End If
                 耐力壁線一覧描画(e.Graphics)
                 bpk = 2
@@ -3466,15 +3466,15 @@ N値計算印刷:
                     bpn = 100
                     brj = 100
                     YukaKukakuHoko = 100
-                    btg = 1
+                    RunningPageNo = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
                     bqg = 0
                 ElseIf Check性能火打構面.Checked = False And Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                     目次ページカウント = 0
                     For k = 1 To 30
-                        If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
-                            目次ページカウント = Val(bth(k))
+                        If (Val(SectionStartPage(k)) > 0) And (目次ページカウント < Val(SectionStartPage(k))) Then
+                            目次ページカウント = Val(SectionStartPage(k))
                         End If
                     Next
                     If Check性能床倍率.Checked = True Then
@@ -3492,7 +3492,7 @@ N値計算印刷:
                         bpn = 100
                         brj = 100
                         YukaKukakuHoko = 100
-                        btg = 1
+                        RunningPageNo = 1
                         PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                         e.HasMorePages = False
                         bqg = 0
@@ -3515,8 +3515,8 @@ N値計算印刷:
             If Kaidate = 0 Then
                 火打構面見出し描画1(e.Graphics)
                 書式設定4()
-                If bth(16) = 0 Then
-                    bth(16) = btg - 1
+                If SectionStartPage(16) = 0 Then
+                    SectionStartPage(16) = RunningPageNo - 1
                 End If
                 火打構面描画(e.Graphics)
                 If Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
@@ -3527,7 +3527,7 @@ N値計算印刷:
                     bpn = 100
                     brj = 100
                     YukaKukakuHoko = 100
-                    btg = 1
+                    RunningPageNo = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
                     bqg = 0
@@ -3536,8 +3536,8 @@ N値計算印刷:
                 If Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                     目次ページカウント = 0
                     For k = 1 To 30
-                        If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
-                            目次ページカウント = Val(bth(k))
+                        If (Val(SectionStartPage(k)) > 0) And (目次ページカウント < Val(SectionStartPage(k))) Then
+                            目次ページカウント = Val(SectionStartPage(k))
                         End If
                     Next
                     If Check性能床倍率.Checked = True Then
@@ -3556,7 +3556,7 @@ N値計算印刷:
                     bpn = 100
                     brj = 100
                     YukaKukakuHoko = 100
-                    btg = 1
+                    RunningPageNo = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
                     bqg = 0
@@ -3572,8 +3572,8 @@ N値計算印刷:
             If HiutiUMU(2) = 0 Then
                 火打構面見出し描画1(e.Graphics)
                 書式設定6()
-                If bth(16) = 0 Then
-                    bth(16) = btg - 1
+                If SectionStartPage(16) = 0 Then
+                    SectionStartPage(16) = RunningPageNo - 1
                 End If
                 火打構面描画(e.Graphics)
                 If Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
@@ -3584,15 +3584,15 @@ N値計算印刷:
                     bpn = 100
                     brj = 100
                     YukaKukakuHoko = 100
-                    btg = 1
+                    RunningPageNo = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
                     bqg = 0
                 ElseIf Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                     目次ページカウント = 0
                     For k = 1 To 30
-                        If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
-                            目次ページカウント = Val(bth(k))
+                        If (Val(SectionStartPage(k)) > 0) And (目次ページカウント < Val(SectionStartPage(k))) Then
+                            目次ページカウント = Val(SectionStartPage(k))
                         End If
                     Next
                     If Check性能床倍率.Checked = True Then
@@ -3610,7 +3610,7 @@ N値計算印刷:
                         bpn = 100
                         brj = 100
                         YukaKukakuHoko = 100
-                        btg = 1
+                        RunningPageNo = 1
                         PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                         e.HasMorePages = False
                         bqg = 0
@@ -3622,16 +3622,16 @@ N値計算印刷:
             Else
                 火打構面見出し描画1(e.Graphics)
                 書式設定2()
-                If bth(16) = 0 Then
-                    bth(16) = btg - 1
+                If SectionStartPage(16) = 0 Then
+                    SectionStartPage(16) = RunningPageNo - 1
                 End If
                 火打構面2階描画(e.Graphics)
                 If HiutiUMU(1) = 1 Then
                     火打構面描画(e.Graphics)
                 End If
                 If Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = False Then
-                    ' bth(17) is set to btg only on this finishing branch.
-                    bth(17) = btg
+                    ' SectionStartPage(17) is set to RunningPageNo only on this finishing branch.
+                    SectionStartPage(17) = RunningPageNo
                     bph = 100
                     表紙印刷順 = 100
                     bpk = 100
@@ -3639,15 +3639,15 @@ N値計算印刷:
                     bpn = 100
                     brj = 100
                     YukaKukakuHoko = 100
-                    btg = 1
+                    RunningPageNo = 1
                     PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                     e.HasMorePages = False
                     bqg = 0
                 ElseIf Check性能胴差通し柱.Checked = False And Check目次印刷.Checked = True Then
                     目次ページカウント = 0
                     For k = 1 To 30
-                        If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
-                            目次ページカウント = Val(bth(k))
+                        If (Val(SectionStartPage(k)) > 0) And (目次ページカウント < Val(SectionStartPage(k))) Then
+                            目次ページカウント = Val(SectionStartPage(k))
                         End If
                     Next
                     If Check性能床倍率.Checked = True Then
@@ -3665,7 +3665,7 @@ N値計算印刷:
                         bpn = 100
                         brj = 100
                         YukaKukakuHoko = 100
-                        btg = 1
+                        RunningPageNo = 1
                         PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                         e.HasMorePages = False
                         bqg = 0
@@ -3687,9 +3687,9 @@ N値計算印刷:
             書式設定1()
             胴差通し柱見出し描画(e.Graphics)
             書式設定13()
-            ' Reached with bth(18) already set when coming through Case 18.
-            If bth(18) = 0 Then
-                bth(18) = btg - 1
+            ' Reached with SectionStartPage(18) already set when coming through Case 18.
+            If SectionStartPage(18) = 0 Then
+                SectionStartPage(18) = RunningPageNo - 1
             End If
             胴差通し柱描画(e.Graphics)
             If Check目次印刷.Checked = False Then
@@ -3700,7 +3700,7 @@ N値計算印刷:
                 bpn = 100
                 brj = 100
                 YukaKukakuHoko = 100
-                btg = 1
+                RunningPageNo = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
                 bqg = 0
@@ -3708,8 +3708,8 @@ N値計算印刷:
             End If
             目次ページカウント = 0
             For k = 1 To 30
-                If (Val(bth(k)) > 0) And (目次ページカウント < Val(bth(k))) Then
-                    目次ページカウント = Val(bth(k))
+                If (Val(SectionStartPage(k)) > 0) And (目次ページカウント < Val(SectionStartPage(k))) Then
+                    目次ページカウント = Val(SectionStartPage(k))
                 End If
             Next
             If Check性能床倍率.Checked = True Then
@@ -3728,7 +3728,7 @@ N値計算印刷:
                 bpn = 100
                 brj = 100
                 YukaKukakuHoko = 100
-                btg = 1
+                RunningPageNo = 1
                 PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
                 e.HasMorePages = False
                 bqg = 0
@@ -3751,7 +3751,7 @@ N値計算印刷:
             bpn = 100
             brj = 100
             YukaKukakuHoko = 100
-            btg = 1
+            RunningPageNo = 1
             PrintPreviewDialog1.Document = PrintDocument4  ' プレビュー表示
             e.HasMorePages = False
             bqg = 0

@@ -6,9 +6,9 @@ Partial Public Class insatu
     Private bpl As Integer
     Private bqg As Integer
     Private bre As Boolean
-    Private bul As Boolean
+    Private 準耐力壁有Flg As Boolean
 
-    Private Sub PrintDocument1_PrintPage_1(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument2.PrintPage
+    Private Sub PrintDocument2_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument2.PrintPage
         Dim printPrevCtl As ToolStrip
         ' The print button is disabled again on every page so it stays off while the preview
         ' renders.
@@ -33,7 +33,7 @@ Partial Public Class insatu
             bpn = 100 '新ページに対応するため擬似ページpnの数値変更をする。(前処理)
             brj = 100 '新ページに対応するため擬似ページprjの数値変更をする。(前処理)
             YukaKukakuHoko = 100
-            btg = 1
+            RunningPageNo = 1
             ' Changing Document hands the preview over to PrintDocument4, and HasMorePages = False
             ' ends this document.
             PrintPreviewDialog1.Document = PrintDocument4
@@ -62,7 +62,7 @@ Partial Public Class insatu
                 bpn = 100 '新ページに対応するため擬似ページpnの数値変更をする。(前処理)
                 brj = 100 '新ページに対応するため擬似ページprjの数値変更をする。(前処理)
                 YukaKukakuHoko = 100
-                btg = 1
+                RunningPageNo = 1
                 PrintPreviewDialog1.Document = PrintDocument4
                 e.HasMorePages = False
                 bqg = 0
@@ -81,7 +81,7 @@ ERR0:
         MessageBox.Show(ml.sErrmsg, ml.TDB, MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
     End Sub
 
-    Private Sub PrintDocument2_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument3.PrintPage
+    Private Sub PrintDocument3_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument3.PrintPage
         Dim printPrevCtl As ToolStrip
         printPrevCtl = TryCast(PrintPreviewDialog1.Controls(ml.obb()), ToolStrip)
         If Not (printPrevCtl Is Nothing) Then
@@ -137,7 +137,7 @@ ERR0:
             brj = 100 '新ページに対応するため擬似ページprjの数値変更をする。(前処理)
             YukaKukakuHoko = 100
             bpj = 100
-            btg = 1
+            RunningPageNo = 1
             bqg = 0 : PrintPreviewDialog1.Document = PrintDocument4 : e.HasMorePages = False
         End If
         Exit Sub
@@ -164,8 +164,8 @@ NOZU:
         ' goes back to 1 for the next set.
         If bpn = Kaidate + 1 Then
             bpn = 1
-            ' For KeisanHoho 11 or 12 with bul set, the plan drawing set comes next.
-            If (KeisanHoho = 11 Or KeisanHoho = 12) And bul = True Then
+            ' For KeisanHoho 11 or 12 with 準耐力壁有Flg set, the plan drawing set comes next.
+            If (KeisanHoho = 11 Or KeisanHoho = 12) And 準耐力壁有Flg = True Then
                 bpk = 1
                 bpl = 2
                 e.HasMorePages = True
@@ -177,7 +177,7 @@ NOZU:
                 brj = 100 '新ページに対応するため擬似ページprjの数値変更をする。(前処理)
                 YukaKukakuHoko = 100
                 bpj = 100
-                btg = 1
+                RunningPageNo = 1
                 PrintPreviewDialog1.Document = PrintDocument4 : e.HasMorePages = False : bqg = 0
             Else
                 ' bpl = 1 and bpj = 32 make the next page leave the loop and reach the 金物図 check.
@@ -234,7 +234,7 @@ NOZU:
                 brj = 100
                 YukaKukakuHoko = 100
                 bpj = 100
-                btg = 1
+                RunningPageNo = 1
                 PrintPreviewDialog1.Document = PrintDocument4
                 e.HasMorePages = False
                 bqg = 0
@@ -266,7 +266,7 @@ NOZU:
         Call 図要素描画11(e.Graphics)
         Call 図要素描画12(e.Graphics)
         If bpn = Kaidate + 1 Then
-            bph = 100 : bpk = 1 : bpl = 100 : bpn = 100 : brj = 100 : YukaKukakuHoko = 100 : bpj = 100 : btg = 1
+            bph = 100 : bpk = 1 : bpl = 100 : bpn = 100 : brj = 100 : YukaKukakuHoko = 100 : bpj = 100 : RunningPageNo = 1
             PrintPreviewDialog1.Document = PrintDocument4 : e.HasMorePages = False : bqg = 0 : Exit Sub
         End If
         bpn = bpn + 1

@@ -25,15 +25,15 @@ Partial Public Class insatu
         g.PageUnit = GraphicsUnit.Millimeter
 
         ' Offsets 0 to 5 pull the left margin in from 20 toward 15 mm, and anything above 5
-        ' clamps at 15. For example, bpu = 3 gives 17, and a negative value widens the margin.
-        If bpu <= 5 Then
-            ma.mh.PLeft = 20 - bpu
+        ' clamps at 15. For example, PrintableOffsetX = 3 gives 17, and a negative value widens the margin.
+        If PrintableOffsetX <= 5 Then
+            ma.mh.PLeft = 20 - PrintableOffsetX
         Else
             ma.mh.PLeft = 15
         End If
         ' The top margin follows the same pattern, going from 16 toward 11 mm.
-        If bpv <= 5 Then
-            ma.mh.PTop = 16 - bpv
+        If PrintableOffsetY <= 5 Then
+            ma.mh.PTop = 16 - PrintableOffsetY
         Else
             ma.mh.PTop = 11
         End If

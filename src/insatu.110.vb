@@ -331,7 +331,7 @@ hh181:
             mh.Pinsatu = Trim(Comboプリンター.Text)
             mh.Pinsatu2 = Combo給紙.Text
 
-            bto = 1
+            YousiBairitu = 1
 
             bt画面延長 = False
 
@@ -361,16 +361,16 @@ hh181:
                                     MessageBoxIcon.Warning)
 #Enable Warning BC42016 ' 暗黙的な型変換 'System.Windows.Forms.DialogResult' から 'String' への変換です。
 hh114:
-            bpu = 0
-            bpv = 0
+            PrintableOffsetX = 0
+            PrintableOffsetY = 0
 
             ' PrintableArea is in hundredths of an inch, so multiplying by 0.254 gives
             ' millimetres; a width of 827 gives 210.06 mm. These are read before the chosen paper
             ' is assigned below, so they come from the page settings PrintDocument1 already holds.
-            bpu = ((PrintDocument1.DefaultPageSettings.PrintableArea.X) * 0.254)
-            bpv = ((PrintDocument1.DefaultPageSettings.PrintableArea.Y) * 0.254)
-            bps = ((PrintDocument1.DefaultPageSettings.PrintableArea.Width) * 0.254)
-            bpt = ((PrintDocument1.DefaultPageSettings.PrintableArea.Height) * 0.254)
+            PrintableOffsetX = ((PrintDocument1.DefaultPageSettings.PrintableArea.X) * 0.254)
+            PrintableOffsetY = ((PrintDocument1.DefaultPageSettings.PrintableArea.Y) * 0.254)
+            PrintableWidth = ((PrintDocument1.DefaultPageSettings.PrintableArea.Width) * 0.254)
+            PrintableHeight = ((PrintDocument1.DefaultPageSettings.PrintableArea.Height) * 0.254)
 
 
             ' With the offset correction ticked, fixed millimetre values replace the printer's
@@ -378,15 +378,15 @@ hh114:
             ' 297; any other gets a 5 mm margin: 210 − 2 × 5 = 200 and 297 − 2 × 5 = 287.
             If Checkズレ修正.Checked = True Then
                 If InStr(mh.Pinsatu, ml.sny) > 0 Or InStr(mh.Pinsatu, ml.snz) > 0 Then
-                    bpu = 0
-                    bpv = 0
-                    bps = 210
-                    bpt = 297
+                    PrintableOffsetX = 0
+                    PrintableOffsetY = 0
+                    PrintableWidth = 210
+                    PrintableHeight = 297
                 Else
-                    bpu = 5
-                    bpv = 5
-                    bps = 200
-                    bpt = 287
+                    PrintableOffsetX = 5
+                    PrintableOffsetY = 5
+                    PrintableWidth = 200
+                    PrintableHeight = 287
                 End If
             End If
 
@@ -520,7 +520,7 @@ hh114:
                 If Check直下率.Checked = True Then
                     bt印刷参照通芯 = 2
                     PrintPreviewDialog1.PrintPreviewControl.StartPage = 0
-                    bto = 1
+                    YousiBairitu = 1
                     PrintPreviewDialog1.WindowState = System.Windows.Forms.FormWindowState.Maximized
                     PrintDocument1.DefaultPageSettings.Landscape = False
                     PrintDocument1.DocumentName = mh.Komoku(0)
@@ -549,7 +549,7 @@ hh114:
                             Exit Sub
                         Else
                             PrintPreviewDialog1.PrintPreviewControl.StartPage = 0
-                            bto = 1
+                            YousiBairitu = 1
                             PrintPreviewDialog1.WindowState = System.Windows.Forms.FormWindowState.Maximized
                             PrintDocument1.DefaultPageSettings.Landscape = False
                             PrintDocument1.DocumentName = mh.Komoku(0)
@@ -579,23 +579,23 @@ hh116:
 hh117:
                 ' The page is landscape, so the printable height becomes the X size and the width
                 ' the Y size.
-                bpu = ((PrintDocument2.DefaultPageSettings.PrintableArea.X) * 0.254)
-                bpv = ((PrintDocument2.DefaultPageSettings.PrintableArea.Y) * 0.254)
-                bps = ((PrintDocument2.DefaultPageSettings.PrintableArea.Height) * 0.254)
-                bpt = ((PrintDocument2.DefaultPageSettings.PrintableArea.Width) * 0.254)
+                PrintableOffsetX = ((PrintDocument2.DefaultPageSettings.PrintableArea.X) * 0.254)
+                PrintableOffsetY = ((PrintDocument2.DefaultPageSettings.PrintableArea.Y) * 0.254)
+                PrintableWidth = ((PrintDocument2.DefaultPageSettings.PrintableArea.Height) * 0.254)
+                PrintableHeight = ((PrintDocument2.DefaultPageSettings.PrintableArea.Width) * 0.254)
 
                 If Check床倍率印刷.Checked = False Then
                     If Checkズレ修正.Checked = True Then
                         If InStr(mh.Pinsatu, ml.sny) > 0 Or InStr(mh.Pinsatu, ml.snz) > 0 Then
-                            bpu = 0
-                            bpv = 0
-                            bps = 420
-                            bpt = 297
+                            PrintableOffsetX = 0
+                            PrintableOffsetY = 0
+                            PrintableWidth = 420
+                            PrintableHeight = 297
                         Else
-                            bpu = 5
-                            bpv = 5
-                            bps = 410
-                            bpt = 287
+                            PrintableOffsetX = 5
+                            PrintableOffsetY = 5
+                            PrintableWidth = 410
+                            PrintableHeight = 287
                         End If
                     End If
                 Else
@@ -603,15 +603,15 @@ hh117:
                     ' pages use 420 × 297, or 410 × 287.
                     If Checkズレ修正.Checked = True Then
                         If InStr(mh.Pinsatu, ml.sny) > 0 Or InStr(mh.Pinsatu, ml.snz) > 0 Then
-                            bpu = 0
-                            bpv = 0
-                            bps = 297
-                            bpt = 210
+                            PrintableOffsetX = 0
+                            PrintableOffsetY = 0
+                            PrintableWidth = 297
+                            PrintableHeight = 210
                         Else
-                            bpu = 5
-                            bpv = 5
-                            bps = 287
-                            bpt = 200
+                            PrintableOffsetX = 5
+                            PrintableOffsetY = 5
+                            PrintableWidth = 287
+                            PrintableHeight = 200
                         End If
                     End If
                 End If
@@ -652,26 +652,26 @@ hh117:
                     Exit Sub
 hh118:
                     PrintPreviewDialog1.PrintPreviewControl.StartPage = 0
-                    ' Tag 3 sets bto to 1.4, while the other previews use 1.
-                    bto = 1.4
+                    ' Tag 3 sets YousiBairitu to 1.4, while the other previews use 1.
+                    YousiBairitu = 1.4
                     PrintDocument3.DefaultPageSettings.PaperSize = 用紙選択List.SelectedItem
                     PrintDocument3.DefaultPageSettings.Landscape = True
-                    bpu = ((PrintDocument3.DefaultPageSettings.PrintableArea.X) * 0.254)
-                    bpv = ((PrintDocument3.DefaultPageSettings.PrintableArea.Y) * 0.254)
-                    bps = ((PrintDocument3.DefaultPageSettings.PrintableArea.Height) * 0.254)
-                    bpt = ((PrintDocument3.DefaultPageSettings.PrintableArea.Width) * 0.254)
+                    PrintableOffsetX = ((PrintDocument3.DefaultPageSettings.PrintableArea.X) * 0.254)
+                    PrintableOffsetY = ((PrintDocument3.DefaultPageSettings.PrintableArea.Y) * 0.254)
+                    PrintableWidth = ((PrintDocument3.DefaultPageSettings.PrintableArea.Height) * 0.254)
+                    PrintableHeight = ((PrintDocument3.DefaultPageSettings.PrintableArea.Width) * 0.254)
 
                     If Checkズレ修正.Checked = True Then
                         If InStr(mh.Pinsatu, ml.sny) > 0 Or InStr(mh.Pinsatu, ml.snz) > 0 Then
-                            bpu = 0
-                            bpv = 0
-                            bps = 420
-                            bpt = 297
+                            PrintableOffsetX = 0
+                            PrintableOffsetY = 0
+                            PrintableWidth = 420
+                            PrintableHeight = 297
                         Else
-                            bpu = 5
-                            bpv = 5
-                            bps = 410
-                            bpt = 287
+                            PrintableOffsetX = 5
+                            PrintableOffsetY = 5
+                            PrintableWidth = 410
+                            PrintableHeight = 287
                         End If
                     End If
 
@@ -712,25 +712,25 @@ hh118:
                         Exit Sub
 hh119:
                         PrintPreviewDialog1.PrintPreviewControl.StartPage = 0
-                        bto = 1.4
+                        YousiBairitu = 1.4
                         PrintDocument3.DefaultPageSettings.PaperSize = 用紙選択List.SelectedItem
                         PrintDocument3.DefaultPageSettings.Landscape = True
-                        bpu = ((PrintDocument3.DefaultPageSettings.PrintableArea.X) * 0.254)
-                        bpv = ((PrintDocument3.DefaultPageSettings.PrintableArea.Y) * 0.254)
-                        bps = ((PrintDocument3.DefaultPageSettings.PrintableArea.Height) * 0.254)
-                        bpt = ((PrintDocument3.DefaultPageSettings.PrintableArea.Width) * 0.254)
+                        PrintableOffsetX = ((PrintDocument3.DefaultPageSettings.PrintableArea.X) * 0.254)
+                        PrintableOffsetY = ((PrintDocument3.DefaultPageSettings.PrintableArea.Y) * 0.254)
+                        PrintableWidth = ((PrintDocument3.DefaultPageSettings.PrintableArea.Height) * 0.254)
+                        PrintableHeight = ((PrintDocument3.DefaultPageSettings.PrintableArea.Width) * 0.254)
 
                         If Checkズレ修正.Checked = True Then
                             If InStr(mh.Pinsatu, ml.sny) > 0 Or InStr(mh.Pinsatu, ml.snz) > 0 Then
-                                bpu = 0
-                                bpv = 0
-                                bps = 420
-                                bpt = 297
+                                PrintableOffsetX = 0
+                                PrintableOffsetY = 0
+                                PrintableWidth = 420
+                                PrintableHeight = 297
                             Else
-                                bpu = 5
-                                bpv = 5
-                                bps = 410
-                                bpt = 287
+                                PrintableOffsetX = 5
+                                PrintableOffsetY = 5
+                                PrintableWidth = 410
+                                PrintableHeight = 287
                             End If
                         End If
 

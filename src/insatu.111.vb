@@ -1,14 +1,14 @@
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 
-    Private bpy
-    Private bpz
-    Private bqe As Boolean
-    Private brl
-    Private brm
-    Private btj
-    Private btq
-    Private btt
+    Private 隅角部表示Flg
+    Private 壁直下率表示Flg
+    Private 全頁印刷Flg As Boolean
+    Private 床倍率印刷Flg
+    Private 筋かい表示Flg
+    Private 原点表示位置
+    Private 金物数量表示Flg
+    Private 性能室名表示Flg
     Private btu As Boolean
 
     Private Sub Comboプリンター_TextChanged(sender As Object, e As EventArgs) Handles Comboプリンター.TextChanged
@@ -76,7 +76,7 @@ Partial Public Class insatu
                 End If
 
 
-                If bul Then
+                If 準耐力壁有Flg Then
                     Check準耐力壁等仕様.Checked = True
                 End If
                 If ma.mh.KeisanHoho = 11 Then
@@ -232,9 +232,9 @@ Partial Public Class insatu
 
             Check床面積内訳.Checked = True
 
-            ' The empty branch means 準耐力壁等仕様 is checked only when KeisanHoho is not 21 and bul is
+            ' The empty branch means 準耐力壁等仕様 is checked only when KeisanHoho is not 21 and 準耐力壁有Flg is
             ' True.
-            If ma.mh.KeisanHoho = 21 Or bul = False Then
+            If ma.mh.KeisanHoho = 21 Or 準耐力壁有Flg = False Then
             Else
                 Check準耐力壁等仕様.Checked = True
             End If
@@ -245,7 +245,7 @@ Partial Public Class insatu
             End If
 
 
-            bqe = True
+            全頁印刷Flg = True
 
             ' The light cyan background marks the selected option; every other radio group here
             ' uses the same colour.
@@ -338,16 +338,16 @@ Partial Public Class insatu
             Check立面図.Checked = False
 
             Check目次印刷.Checked = False
-            bqe = False
+            全頁印刷Flg = False
 
             Radio全頁印刷有.BackColor = Color.FromKnownColor(KnownColor.Control)
             Radio全頁印刷無.BackColor = Color.FromArgb(&HC0, &HFF, &HFF)
         End If
 
-        ' Whichever choice was made, btt is set to 1 and bth(0) to bth(30) are zeroed.
-        btt = 1
+        ' Whichever choice was made, 性能室名表示Flg is set to 1 and SectionStartPage(0) to SectionStartPage(30) are zeroed.
+        性能室名表示Flg = 1
         For i = 0 To 30
-            bth(i) = 0
+            SectionStartPage(i) = 0
         Next
 
     End Sub
@@ -364,12 +364,12 @@ Partial Public Class insatu
 
     End Sub
     ''' <summary>
-    ''' btj takes the sender's Tag. Tags 0 to 4 map to ＤＦ, 左下, 左上, 右上 and 右下, matching the highlight
+    ''' 原点表示位置 takes the sender's Tag. Tags 0 to 4 map to ＤＦ, 左下, 左上, 右上 and 右下, matching the highlight
     ''' below.
     ''' </summary>
     Private Sub Radio原点右下_CheckedChanged(sender As Object, e As EventArgs) Handles Radio原点右下.CheckedChanged, Radio原点左下.CheckedChanged, Radio原点右上.CheckedChanged, Radio原点左上.CheckedChanged, Radio原点ＤＦ.CheckedChanged
 
-        btj = sender.Tag
+        原点表示位置 = sender.Tag
         Radio原点ＤＦ.BackColor = Color.FromKnownColor(KnownColor.Control)
         Radio原点左下.BackColor = Color.FromKnownColor(KnownColor.Control)
         Radio原点左上.BackColor = Color.FromKnownColor(KnownColor.Control)
@@ -400,7 +400,7 @@ Partial Public Class insatu
 
     ''' <summary>
     ''' The corner and wall-below-ratio options depend on 14床面積. They are unchecked before being
-    ''' disabled, which also runs their handler and zeroes bpy and bpz.
+    ''' disabled, which also runs their handler and zeroes 隅角部表示Flg and 壁直下率表示Flg.
     ''' </summary>
     Private Sub Check14床面積_CheckedChanged(sender As Object, e As EventArgs) Handles Check14床面積.CheckedChanged
         If Check14床面積.Checked Then
@@ -430,7 +430,7 @@ Partial Public Class insatu
     End Sub
 
     ''' <summary>
-    ''' The shared controls are told apart by Tag. Tag 5 does nothing, Tag 6 sets btt from 性能室名表示
+    ''' The shared controls are told apart by Tag. Tag 5 does nothing, Tag 6 sets 性能室名表示Flg from 性能室名表示
     ''' unless btu is True, and every other tag updates the floor plan hardware options.
     ''' </summary>
     Private Sub Check平面図金物_CheckedChanged(sender As Object, e As EventArgs) Handles Check平面図金物.CheckedChanged, CheckＮ値表示.CheckedChanged, Check壁倍率表示.CheckedChanged, Check金物数量.CheckedChanged, Check金物一覧表.CheckedChanged, Check性能室名表示.CheckedChanged, Check性能階高表示.CheckedChanged
@@ -443,9 +443,9 @@ Partial Public Class insatu
             If btu Then
             Else
                 If Check性能室名表示.Checked Then
-                    btt = 1
+                    性能室名表示Flg = 1
                 Else
-                    btt = 0
+                    性能室名表示Flg = 0
                 End If
             End If
         Else
@@ -468,10 +468,10 @@ Partial Public Class insatu
                 If Check平面図.Checked = False Then ButtonプレビューＡ３.Enabled = False
             End If
             If Check金物数量.Checked Then
-                ' btq follows 金物数量: 1 when checked, 0 otherwise.
-                btq = 1
+                ' 金物数量表示Flg follows 金物数量: 1 when checked, 0 otherwise.
+                金物数量表示Flg = 1
             Else
-                btq = 0
+                金物数量表示Flg = 0
             End If
 
         End If
@@ -479,19 +479,19 @@ Partial Public Class insatu
     End Sub
 
     ''' <summary>
-    ''' Any change to these sections zeroes bth(0) to bth(30). Tag 9 also enables the floor preview
+    ''' Any change to these sections zeroes SectionStartPage(0) to SectionStartPage(30). Tag 9 also enables the floor preview
     ''' only while 性能床倍率 is checked.
     ''' </summary>
     Private Sub Check性能水平構面_CheckedChanged(sender As Object, e As EventArgs) Handles Check性能床倍率.CheckedChanged, Check性能火打構面.CheckedChanged, Check性能耐力壁線.CheckedChanged, Check性能水平構面仕様.CheckedChanged, Check性能床区画.CheckedChanged, Check性能水平構面.CheckedChanged, Check性能胴差通し柱.CheckedChanged
 
 
         For i = 0 To 30
-            bth(i) = 0
+            SectionStartPage(i) = 0
         Next i
 
         If sender.Tag = 0 Then
         ElseIf sender.Tag = 1 Then
-            btt = 1
+            性能室名表示Flg = 1
         ElseIf sender.Tag = 9 Then
             If Check性能床倍率.Checked Then
                 Buttonプレビュー床.Enabled = True
@@ -529,15 +529,15 @@ Partial Public Class insatu
 
     Private Sub Check床倍率印刷_CheckedChanged(sender As Object, e As EventArgs) Handles Check床倍率印刷.CheckedChanged
 
-        ' For KeisanHoho 12 the controls keep their current state and brl is left unchanged.
+        ' For KeisanHoho 12 the controls keep their current state and 床倍率印刷Flg is left unchanged.
         If ma.mh.KeisanHoho = 12 Then
             Exit Sub
         End If
         If My.Forms.maincad.Radio軸組工法.Checked Then
             If Check床倍率印刷.Checked = False Then
-                ' brl is 0 when unchecked and 1 when checked. The label text and colours follow
+                ' 床倍率印刷Flg is 0 when unchecked and 1 when checked. The label text and colours follow
                 ' it.
-                brl = 0
+                床倍率印刷Flg = 0
                 Label印刷方法.Text = ml.get_insatuho()
                 Label印刷方法.ForeColor = Color.White
                 Label印刷方法.BackColor = Color.Teal
@@ -546,7 +546,7 @@ Partial Public Class insatu
                 Check床倍率印刷.ForeColor = Color.White
                 Check床倍率印刷.BackColor = Color.Teal
             Else
-                brl = 1
+                床倍率印刷Flg = 1
                 Label印刷方法.Text = ml.get_insatuhojika()
                 Label印刷方法.ForeColor = Color.Black
                 Label印刷方法.BackColor = Color.White
@@ -565,25 +565,25 @@ Partial Public Class insatu
     End Sub
     Private Sub Check壁直下率_CheckedChanged(sender As Object, e As EventArgs) Handles Check壁直下率.CheckedChanged, Check隅角部.CheckedChanged, Check筋かい表示.CheckedChanged
 
-        ' Each Tag drives one flag: 0 sets brm, 1 sets bpy, 2 sets bpz, each to 1 when checked and
+        ' Each Tag drives one flag: 0 sets 筋かい表示Flg, 1 sets 隅角部表示Flg, 2 sets 壁直下率表示Flg, each to 1 when checked and
         ' 0 otherwise.
         If sender.Tag = 0 Then
             If Check筋かい表示.Checked Then
-                brm = 1
+                筋かい表示Flg = 1
             Else
-                brm = 0
+                筋かい表示Flg = 0
             End If
         ElseIf sender.Tag = 1 Then
             If Check隅角部.Checked Then
-                bpy = 1
+                隅角部表示Flg = 1
             Else
-                bpy = 0
+                隅角部表示Flg = 0
             End If
         ElseIf sender.Tag = 2 Then
             If Check壁直下率.Checked Then
-                bpz = 1
+                壁直下率表示Flg = 1
             Else
-                bpz = 0
+                壁直下率表示Flg = 0
             End If
         End If
 
@@ -635,9 +635,9 @@ Partial Public Class insatu
 
     Private Sub Check軸組Ｘ方向_CheckedChanged(sender As Object, e As EventArgs) Handles Check軸組Ｘ方向.CheckedChanged
 
-        ' Any change to these sections zeroes bth(0) to bth(30).
+        ' Any change to these sections zeroes SectionStartPage(0) to SectionStartPage(30).
         For i = 0 To 30
-            bth(i) = 0
+            SectionStartPage(i) = 0
         Next i
 
         If Check軸組Ｘ方向.Checked Then
@@ -657,7 +657,7 @@ Partial Public Class insatu
 
     Private Sub Check軸組Ｙ方向_CheckedChanged(sender As Object, e As EventArgs) Handles Check軸組Ｙ方向.CheckedChanged
         For i = 0 To 30
-            bth(i) = 0
+            SectionStartPage(i) = 0
         Next i
 
         If Check軸組Ｙ方向.Checked Then
@@ -677,7 +677,7 @@ Partial Public Class insatu
 
     Private Sub Check軸組斜め方向_CheckedChanged(sender As Object, e As EventArgs) Handles Check軸組斜め方向.CheckedChanged
         For i = 0 To 30
-            bth(i) = 0
+            SectionStartPage(i) = 0
         Next i
 
         If Check軸組斜め方向.Checked Then
@@ -708,7 +708,7 @@ Partial Public Class insatu
     Private Sub Check平面図_CheckedChanged(sender As Object, e As EventArgs) Handles Check平面図.CheckedChanged
         Dim i As Integer = 0
         For i = 0 To 30
-            bth(i) = 0
+            SectionStartPage(i) = 0
         Next i
 
         If Check平面図.Checked = True Then
@@ -723,7 +723,7 @@ Partial Public Class insatu
     Private Sub CheckＮ値一覧_CheckedChanged(sender As Object, e As EventArgs) Handles CheckＮ値一覧.CheckedChanged
         Dim i As Integer = 0
         For i = 0 To 30
-            bth(i) = 0
+            SectionStartPage(i) = 0
         Next i
 
         If CheckＮ値一覧.Checked = True And Check平面図金物.Checked = True Then
@@ -738,7 +738,7 @@ Partial Public Class insatu
     Private Sub Check補足説明_CheckedChanged(sender As Object, e As EventArgs) Handles Check補足説明.CheckedChanged, Check壁量計算.CheckedChanged, Check立面図.CheckedChanged, Check設計概要.CheckedChanged, Check表紙.CheckedChanged
         Dim i As Integer = 0
         For i = 0 To 30
-            bth(i) = 0
+            SectionStartPage(i) = 0
         Next i
     End Sub
 

@@ -1,9 +1,9 @@
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 
-    Dim btomoji As String
-    Dim btData(,) As String
-    Dim btDataMax As Integer
+    Dim 目次行文字 As String
+    Dim 目次表Data(,) As String
+    Dim 目次表DataMax As Integer
 
 
     Private Sub Check目次印刷_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Check目次印刷.CheckedChanged   '2013/09/13 この1行追加
@@ -35,13 +35,13 @@ Partial Public Class insatu
         ' Clears rows left by an earlier call so no stale entries remain.
         For j = 0 To 50
             For i = 0 To 4
-                btData(j, i) = ""
+                目次表Data(j, i) = ""
             Next
         Next
 
         ListBox4.Items.Clear()
 
-        btDataMax = 0
+        目次表DataMax = 0
 
         If ma.mh.LineCount <= 0 Then Exit Sub
         For j = 1 To ma.mh.LineCount
@@ -56,27 +56,27 @@ Partial Public Class insatu
         For j = 0 To ListBox4.Items.Count - 1
             ' Only rows 0 to 50 are cleared above, so parsing stops after 51 rows.
             If j = 51 Then Exit For
-            btomoji = ListBox4.Items(j).ToString
+            目次行文字 = ListBox4.Items(j).ToString
 
             ' Column 2 was listed plus 500000; subtracting 500000 restores it.
-            btData(j, 0) = Val(Strings.Left(btomoji, InStr(btomoji, ml.FieldSeparator()) - 1)) - 500000
-            btomoji = Mid(btomoji, InStr(btomoji, ml.FieldSeparator()) + 1)
+            目次表Data(j, 0) = Val(Strings.Left(目次行文字, InStr(目次行文字, ml.FieldSeparator()) - 1)) - 500000
+            目次行文字 = Mid(目次行文字, InStr(目次行文字, ml.FieldSeparator()) + 1)
             ' Column 1 was stored as 400000-(v+200000), that is 200000-v, so subtracting from
             ' 200000 gives v back; v=30 is listed as 199970.
-            btData(j, 1) = 200000 - Val(Strings.Left(btomoji, InStr(btomoji, ml.FieldSeparator()) - 1))
-            btomoji = Mid(btomoji, InStr(btomoji, ml.FieldSeparator()) + 1)
-            btData(j, 2) = Strings.Left(btomoji, InStr(btomoji, ml.FieldSeparator()) - 1)
-            btomoji = Mid(btomoji, InStr(btomoji, ml.FieldSeparator()) + 1)
-            btData(j, 3) = Strings.Left(btomoji, InStr(btomoji, ml.FieldSeparator()) - 1)
-            btomoji = Mid(btomoji, InStr(btomoji, ml.FieldSeparator()) + 1)
-            btData(j, 4) = btomoji
+            目次表Data(j, 1) = 200000 - Val(Strings.Left(目次行文字, InStr(目次行文字, ml.FieldSeparator()) - 1))
+            目次行文字 = Mid(目次行文字, InStr(目次行文字, ml.FieldSeparator()) + 1)
+            目次表Data(j, 2) = Strings.Left(目次行文字, InStr(目次行文字, ml.FieldSeparator()) - 1)
+            目次行文字 = Mid(目次行文字, InStr(目次行文字, ml.FieldSeparator()) + 1)
+            目次表Data(j, 3) = Strings.Left(目次行文字, InStr(目次行文字, ml.FieldSeparator()) - 1)
+            目次行文字 = Mid(目次行文字, InStr(目次行文字, ml.FieldSeparator()) + 1)
+            目次表Data(j, 4) = 目次行文字
         Next
 
         ' Up to 51 rows are filled, and the count is capped at 51.
         If ListBox4.Items.Count > 51 Then
-            btDataMax = 51
+            目次表DataMax = 51
         Else
-            btDataMax = ListBox4.Items.Count
+            目次表DataMax = ListBox4.Items.Count
         End If
 
     End Sub

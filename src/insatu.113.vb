@@ -5,20 +5,20 @@ Partial Public Class insatu
     ''' These three fields hold vertical page positions: the running cursor, the top of the current
     ''' box and the top of the legend body.
     ''' </summary>
-    Dim bqz As Single
+    Dim ColumnLineTopY As Single
 
     ''' <summary>
-    ''' bui holds one row per entry in five columns: two heights, two flags and a rating code. Only
-    ''' the first buj rows are read.
+    ''' BunkiJyoukenData holds one row per entry in five columns: two heights, two flags and a rating code. Only
+    ''' the first BunkiJyoukenCount rows are read.
     ''' </summary>
-    Dim bui(,) As String
-    Dim buj As Integer
+    Dim BunkiJyoukenData(,) As String
+    Dim BunkiJyoukenCount As Integer
 
     ''' <summary>
     ''' Draws the whole page on g, with PLeft and PTop as the origin and the table 180 units wide,
     ''' in whatever units g is set to.
     ''' </summary>
-    Private Sub bvv(ByVal g As Graphics)
+    Private Sub DrawBunkiJyoukenTable(ByVal g As Graphics)
         Dim fnt As Font
         Dim i As Integer
         Dim fontSize As Single
@@ -140,30 +140,30 @@ Partial Public Class insatu
         y = bqx - txtSize.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, x, y)
 
-        ' Rows are drawn from index buj - 1 down to 0, so the entry stored last appears at the top
-        ' of the table. When buj is 0 no rows are drawn and the header meets the bottom rule
-        ' directly. When buj exceeds the rows in bui, the index error jumps to ERR_MSG1 with the
+        ' Rows are drawn from index BunkiJyoukenCount - 1 down to 0, so the entry stored last appears at the top
+        ' of the table. When BunkiJyoukenCount is 0 no rows are drawn and the header meets the bottom rule
+        ' directly. When BunkiJyoukenCount exceeds the rows in BunkiJyoukenData, the index error jumps to ERR_MSG1 with the
         ' page half drawn.
-        For i = buj - 1 To 0 Step -1
+        For i = BunkiJyoukenCount - 1 To 0 Step -1
             ' Each row is 6 units tall: the rule, 3 down to the text's vertical centre, then 3
             ' more to the next rule.
             bqx += 3
             g.DrawLine(linePen, ma.mh.PLeft, bqx, ma.mh.PLeft + 180, bqx)
             bqx += 3
-            btv = Format(Val(bui(i, 0)), ML.lqi)
+            btv = Format(Val(BunkiJyoukenData(i, 0)), ML.lqi)
             txtSize = g.MeasureString(btv, fnt, 5000, sf)
             ' Heights are right-aligned 5 units inside their column edges at 25 and 50.
             x = ma.mh.PLeft + 20 - txtSize.Width
             y = bqx - txtSize.Height / 2
             g.DrawString(btv, fnt, Brushes.Black, x, y)
 
-            btv = Format(Val(bui(i, 1)), ML.lqi)
+            btv = Format(Val(BunkiJyoukenData(i, 1)), ML.lqi)
             txtSize = g.MeasureString(btv, fnt, 5000, sf)
             x = ma.mh.PLeft + 45 - txtSize.Width
             y = bqx - txtSize.Height / 2
             g.DrawString(btv, fnt, Brushes.Black, x, y)
             ' Only a value of exactly 1 shows ML.lqj, and empty or non-numeric text counts as 0.
-            If Val(bui(i, 2)) = 1 Then
+            If Val(BunkiJyoukenData(i, 2)) = 1 Then
                 btv = ML.lqj
             Else
                 btv = ML.lqk
@@ -172,7 +172,7 @@ Partial Public Class insatu
             x = ma.mh.PLeft + 65 - txtSize.Width / 2
             y = bqx - txtSize.Height / 2
             g.DrawString(btv, fnt, Brushes.Black, x, y)
-            If Val(bui(i, 3)) = 1 Then
+            If Val(BunkiJyoukenData(i, 3)) = 1 Then
                 btv = ML.lqj
             Else
                 btv = ML.lqk
@@ -186,11 +186,11 @@ Partial Public Class insatu
             ' including the 0 that Val gives for empty or non-numeric text, gets ML.lql. The same
             ' ML.lgl, ML.lgo and ML.lgr labels head the legend rows below, so both places must
             ' change together.
-            If Val(bui(i, 4)) = 1 Or Val(bui(i, 4)) = 31 Then
+            If Val(BunkiJyoukenData(i, 4)) = 1 Or Val(BunkiJyoukenData(i, 4)) = 31 Then
                 btv = ML.lgl
-            ElseIf Val(bui(i, 4)) = 2 Or Val(bui(i, 4)) = 32 Then
+            ElseIf Val(BunkiJyoukenData(i, 4)) = 2 Or Val(BunkiJyoukenData(i, 4)) = 32 Then
                 btv = ML.lgo
-            ElseIf Val(bui(i, 4)) = 33 Then
+            ElseIf Val(BunkiJyoukenData(i, 4)) = 33 Then
                 btv = ML.lgr
             Else
                 btv = ML.lql
@@ -238,9 +238,9 @@ Partial Public Class insatu
         g.DrawString(btv, fnt, Brushes.Black, x, y)
 
         bqx += 3
-        ' The divider at 15 starts from bqz, below the heading row, so the heading spans both of
+        ' The divider at 15 starts from ColumnLineTopY, below the heading row, so the heading spans both of
         ' its left columns.
-        bqz = bqx
+        ColumnLineTopY = bqx
         g.DrawLine(linePen, ma.mh.PLeft, bqx, ma.mh.PLeft + 180, bqx)
         bqx += 3
         btv = ML.lgl
@@ -352,7 +352,7 @@ Partial Public Class insatu
         g.DrawLine(linePen, ma.mh.PLeft, bqy, ma.mh.PLeft, bqx)
         g.DrawLine(linePen, ma.mh.PLeft + 180, bqy, ma.mh.PLeft + 180, bqx)
         linePen.Width = 0.1
-        g.DrawLine(linePen, ma.mh.PLeft + 15, bqz, ma.mh.PLeft + 15, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 15, ColumnLineTopY, ma.mh.PLeft + 15, bqx)
         g.DrawLine(linePen, ma.mh.PLeft + 95, bqy, ma.mh.PLeft + 95, bqx)
 
 

@@ -1,7 +1,7 @@
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 
-    Dim buk As Boolean
+    Dim GroupBox2有効Flg As Boolean
 
 ''' <summary>
 ''' Draws one page's header in millimetres: the version line, the project line, optional detail
@@ -19,16 +19,16 @@ Private Sub 直下率見出し描画(ByVal g As Graphics)
         Dim x, y As Single
         Dim sf As New StringFormat
         g.PageUnit = GraphicsUnit.Millimeter
-        ' Small offsets pull the margin inward from 20 mm (bpu 3 gives 17). Any value above 5
+        ' Small offsets pull the margin inward from 20 mm (PrintableOffsetX 3 gives 17). Any value above 5
         ' fixes it at 15.
-        If bpu <= 5 Then
-            ma.mh.PLeft = 20 - bpu
+        If PrintableOffsetX <= 5 Then
+            ma.mh.PLeft = 20 - PrintableOffsetX
         Else
             ma.mh.PLeft = 15
         End If
-        ' The same rule applies to the top margin: bpv 2 gives 14, and any value above 5 gives 11.
-        If bpv <= 5 Then
-            ma.mh.PTop = 16 - bpv
+        ' The same rule applies to the top margin: PrintableOffsetY 2 gives 14, and any value above 5 gives 11.
+        If PrintableOffsetY <= 5 Then
+            ma.mh.PTop = 16 - PrintableOffsetY
         Else
             ma.mh.PTop = 11
         End If
@@ -65,9 +65,9 @@ Private Sub 直下率見出し描画(ByVal g As Graphics)
         fontSize = 8
         fnt = New Font(ma.mh.InsatuFont, fontSize, System.Drawing.FontStyle.Regular)
         x = ma.mh.PLeft
-        ' Header lines stack 3 mm apart. When bto is 1.4 they start at PTop-5; otherwise they
+        ' Header lines stack 3 mm apart. When YousiBairitu is 1.4 they start at PTop-5; otherwise they
         ' start at PTop-10.
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             y = ma.mh.PTop - 5
         Else
             y = ma.mh.PTop - 10
@@ -75,7 +75,7 @@ Private Sub 直下率見出し描画(ByVal g As Graphics)
         g.DrawString(btv, fnt, Brushes.Black, x, y)
         btv = ma.mh.Komoku(0)
         x = ma.mh.PLeft
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             y = ma.mh.PTop - 2
         Else
             y = ma.mh.PTop - 7
@@ -85,7 +85,7 @@ Private Sub 直下率見出し描画(ByVal g As Graphics)
             If ma.mh.Komoku(7) <> "" Then
                 btv = ma.ml.sne & ma.mh.Komoku(7)
                 x = ma.mh.PLeft
-                If bto = 1.4 Then
+                If YousiBairitu = 1.4 Then
                     y = ma.mh.PTop + 1
                 Else
                     y = ma.mh.PTop - 4
@@ -97,13 +97,13 @@ Private Sub 直下率見出し描画(ByVal g As Graphics)
                 ' Komoku(4) takes the line below Komoku(7) when that line was printed. Otherwise
                 ' it moves up into Komoku(7)'s slot.
                 If ma.mh.Komoku(7) <> "" Then
-                    If bto = 1.4 Then
+                    If YousiBairitu = 1.4 Then
                         y = ma.mh.PTop + 4
                     Else
                         y = ma.mh.PTop - 1
                     End If
                 Else
-                    If bto = 1.4 Then
+                    If YousiBairitu = 1.4 Then
                         y = ma.mh.PTop + 1
                     Else
                         y = ma.mh.PTop - 4
@@ -113,10 +113,10 @@ Private Sub 直下率見出し描画(ByVal g As Graphics)
                 g.DrawString(btv, fnt, Brushes.Black, x, y)
             End If
         End If
-        ' Five watermark copies are centred on x=205 when bto is 1.4, or x=105 otherwise. They sit
+        ' Five watermark copies are centred on x=205 when YousiBairitu is 1.4, or x=105 otherwise. They sit
         ' 50 mm apart, from PTop+40 to PTop+240. The 5000 layout width keeps the measured text on
         ' one line.
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             fontSize = 72
             fnt = New Font(ma.ml.Ό, fontSize, System.Drawing.FontStyle.Bold)
             btw = ma.ml.sng
@@ -170,35 +170,35 @@ Private Sub 直下率見出し描画(ByVal g As Graphics)
         fontSize = 10.5
         fnt = New Font(ma.mh.InsatuFont, fontSize, System.Drawing.FontStyle.Regular)
         If Checkページ印刷.Checked = True Then
-            ' btg is the running page counter. For sections 31 and 32 it jumps forward to the bth
+            ' RunningPageNo is the running page counter. For sections 31 and 32 it jumps forward to the SectionStartPage
             ' count only when that count is ahead, and it never moves back.
-            If bpj = 31 And Check平面図.Checked = True And bth(1) > 0 And bth(1) > btg Then
-                btv = ma.ml.nsy & bth(1)
-                btg = bth(1)
-            ElseIf bpj = 32 And Check金物一覧表.Checked = True And Check平面図金物.Checked = True And (bth(30) + 1) > 0 And (bth(30) + 1) > btg Then
-                btv = ma.ml.nsy & (bth(30) + 1)
-                btg = (bth(30) + 1)
-            ElseIf bpj = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked = True And (bth(30) + 1) > 0 And (bth(30) + 1) > btg Then
-                btv = ma.ml.nsy & (bth(30) + 1)
-                btg = bth(30) + 1
+            If bpj = 31 And Check平面図.Checked = True And SectionStartPage(1) > 0 And SectionStartPage(1) > RunningPageNo Then
+                btv = ma.ml.nsy & SectionStartPage(1)
+                RunningPageNo = SectionStartPage(1)
+            ElseIf bpj = 32 And Check金物一覧表.Checked = True And Check平面図金物.Checked = True And (SectionStartPage(30) + 1) > 0 And (SectionStartPage(30) + 1) > RunningPageNo Then
+                btv = ma.ml.nsy & (SectionStartPage(30) + 1)
+                RunningPageNo = (SectionStartPage(30) + 1)
+            ElseIf bpj = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked = True And (SectionStartPage(30) + 1) > 0 And (SectionStartPage(30) + 1) > RunningPageNo Then
+                btv = ma.ml.nsy & (SectionStartPage(30) + 1)
+                RunningPageNo = SectionStartPage(30) + 1
             ElseIf Check表紙.Checked = True Then
-                btv = ma.ml.nsy & btg
+                btv = ma.ml.nsy & RunningPageNo
             Else
                 ' A start number offsets the counter: counter 3 with start 10 prints 12. Zero,
                 ' negative or non-numeric input prints the counter unchanged.
                 If Fix(Val(Text印刷開始番号.Text)) <= 0 Then
-                    btv = ma.ml.nsy & btg
+                    btv = ma.ml.nsy & RunningPageNo
                 Else
-                    btv = ma.ml.nsy & CStr(btg + Fix(Val(Text印刷開始番号.Text)) - 1)
+                    btv = ma.ml.nsy & CStr(RunningPageNo + Fix(Val(Text印刷開始番号.Text)) - 1)
                 End If
             End If
-            btg = btg + 1
+            RunningPageNo = RunningPageNo + 1
             If Check頁印刷中央下.Checked = True Then
                 btv = btv & ma.ml.nsz
                 sz = g.MeasureString(btv, fnt, 1000, sf)
-                ' bto 1 centres the number at PLeft+90, and other values centre it at PLeft+180.
+                ' YousiBairitu 1 centres the number at PLeft+90, and other values centre it at PLeft+180.
                 ' Subtracting the height sets the text's bottom edge at PTop+275.
-                If bto = 1 Then
+                If YousiBairitu = 1 Then
                     x = ma.mh.PLeft + 90 - sz.Width / 2
                 Else
                     x = ma.mh.PLeft + 180 - sz.Width / 2
@@ -208,7 +208,7 @@ Private Sub 直下率見出し描画(ByVal g As Graphics)
             Else
                 sz = g.MeasureString(btv, fnt, 1000, sf)
                 ' The number is right-aligned to PLeft+175 or PLeft+385 on the first header line.
-                If bto = 1 Then
+                If YousiBairitu = 1 Then
                     x = ma.mh.PLeft + 175 - sz.Width
                 Else
                     x = ma.mh.PLeft + 385 - sz.Width
@@ -232,9 +232,9 @@ Private Sub 書式設定2()
         End If
     End Sub
 
-Private Sub bwn(ByVal sender As Object, ByVal e As System.EventArgs) Handles Check直下率.CheckedChanged
+Private Sub Check直下率_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Check直下率.CheckedChanged
         ' Turning the ratio check on leaves only the A3 preview active. Turning it off re-enables
-        ' GroupBox2 only when buk is set.
+        ' GroupBox2 only when GroupBox2有効Flg is set.
         If Check直下率.Checked = True Then
             Radio全頁印刷無.Checked = True
             GroupBox6.Enabled = False
@@ -246,7 +246,7 @@ Private Sub bwn(ByVal sender As Object, ByVal e As System.EventArgs) Handles Che
         Else
             GroupBox6.Enabled = True
             GroupBox1.Enabled = True
-            If buk = True Then
+            If GroupBox2有効Flg = True Then
                 GroupBox2.Enabled = True
             End If
             ButtonプレビューＡ３.Enabled = False

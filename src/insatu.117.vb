@@ -109,11 +109,11 @@ Partial Public Class insatu
 		' A width of 0.2 gives 0.2 mm rules under millimetre page units.
 		p.Width = 0.2
 
-		' The table moves 1 mm left per bpu step and stops at 45. For example, bpu 0 gives 50, bpu
-		' 3 gives 47 and bpu 8 gives 45.
+		' The table moves 1 mm left per PrintableOffsetX step and stops at 45. For example, PrintableOffsetX 0 gives 50, PrintableOffsetX
+		' 3 gives 47 and PrintableOffsetX 8 gives 45.
 		Dim tableLeft As Object
-		If bpu <= 5 Then
-			tableLeft = 50 - bpu
+		If PrintableOffsetX <= 5 Then
+			tableLeft = 50 - PrintableOffsetX
 		Else
 			tableLeft = 45
 		End If

@@ -47,47 +47,47 @@ Partial Public Class insatu
 
         aa.PageUnit = GraphicsUnit.Millimeter
 
-        brh = 1
+        PlanScale = 1
 
         ' Extents inside ±9000 keep the fixed ±10000 frame and scale 1.
         If ma.mh.MaxWidthX1(1) > -9000 And ma.mh.MaxWidthX2(1) < 9000 And ma.mh.MaxWidthY1(1) > -9000 And ma.mh.MaxWidthY2(1) < 9000 Then
-            bqk = 10000
-            bql = 10000
+            PlanFrameHalfWidth = 10000
+            PlanFrameHalfHeight = 10000
         Else
-            ' brg ends as the largest of the four extents passed through the Math method named by
+            ' PlanExtentOverflow ends as the largest of the four extents passed through the Math method named by
             ' ma.ml.Ґ(), minus 9000.
-            brg = NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.MaxWidthX1(1)}, Nothing, Nothing, Nothing) - 9000
-            If brg < NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.MaxWidthX2(1)}, Nothing, Nothing, Nothing) - 9000 Then
-                brg = NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.MaxWidthX2(1)}, Nothing, Nothing, Nothing) - 9000
+            PlanExtentOverflow = NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.MaxWidthX1(1)}, Nothing, Nothing, Nothing) - 9000
+            If PlanExtentOverflow < NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.MaxWidthX2(1)}, Nothing, Nothing, Nothing) - 9000 Then
+                PlanExtentOverflow = NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.MaxWidthX2(1)}, Nothing, Nothing, Nothing) - 9000
             End If
-            If brg < NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.MaxWidthY1(1)}, Nothing, Nothing, Nothing) - 9000 Then
-                brg = NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.MaxWidthY1(1)}, Nothing, Nothing, Nothing) - 9000
+            If PlanExtentOverflow < NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.MaxWidthY1(1)}, Nothing, Nothing, Nothing) - 9000 Then
+                PlanExtentOverflow = NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.MaxWidthY1(1)}, Nothing, Nothing, Nothing) - 9000
             End If
-            If brg < NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.MaxWidthY2(1)}, Nothing, Nothing, Nothing) - 9000 Then
-                brg = NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.MaxWidthY2(1)}, Nothing, Nothing, Nothing) - 9000
+            If PlanExtentOverflow < NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.MaxWidthY2(1)}, Nothing, Nothing, Nothing) - 9000 Then
+                PlanExtentOverflow = NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.MaxWidthY2(1)}, Nothing, Nothing, Nothing) - 9000
             End If
 
-            ' Rounds the overflow down to whole thousands and adds one more; e.g. brg 2500 gives
-            ' 10000 + 2000 + 1000 = 13000, so brh = 10000 / 13000 ≈ 0.77.
-            bqk = 10000 + Fix(brg / 1000) * 1000 + 1000
-            bql = 10000 + Fix(brg / 1000) * 1000 + 1000
-            brh = 10000 / bqk
+            ' Rounds the overflow down to whole thousands and adds one more; e.g. PlanExtentOverflow 2500 gives
+            ' 10000 + 2000 + 1000 = 13000, so PlanScale = 10000 / 13000 ≈ 0.77.
+            PlanFrameHalfWidth = 10000 + Fix(PlanExtentOverflow / 1000) * 1000 + 1000
+            PlanFrameHalfHeight = 10000 + Fix(PlanExtentOverflow / 1000) * 1000 + 1000
+            PlanScale = 10000 / PlanFrameHalfWidth
         End If
         ' With no rescale this gives 0.0085 mm per unit, so the ±10000 frame spans 170 mm, the
         ' same width used to centre the title.
-        brh = brh * 0.0085
+        PlanScale = PlanScale * 0.0085
 
         ' Page units are millimetres, so the origin sits at the page centre raised 33 mm.
-        aa.TranslateTransform(bps / 2, bpt / 2 - 33) '2003.03.24
+        aa.TranslateTransform(PrintableWidth / 2, PrintableHeight / 2 - 33) '2003.03.24
         ' Negative Y makes plan coordinates point up, so text must be flipped back before drawing
         ' and flipped again afterwards.
-        aa.ScaleTransform(brh, -brh)
+        aa.ScaleTransform(PlanScale, -PlanScale)
 
         System.Threading.Thread.Sleep(100)
         Application.DoEvents()
 
-        aDoubleArray(1) = Int(bqk)
-        aDoubleArray(2) = Int(bql)
+        aDoubleArray(1) = Int(PlanFrameHalfWidth)
+        aDoubleArray(2) = Int(PlanFrameHalfHeight)
 
         GRAPHPEN = New Pen(Brushes.Black)
         GRAPHPEN.Width = 30
@@ -106,9 +106,9 @@ Partial Public Class insatu
 
         ' Each text flip must be paired with a restoring flip, or the later lines are mirrored.
         aa.ScaleTransform(1, -1)
-        ' A smaller scale gives a slightly larger font in plan units; e.g. brh 0.0085 gives 900 /
+        ' A smaller scale gives a slightly larger font in plan units; e.g. PlanScale 0.0085 gives 900 /
         ' 1.0085 ≈ 892.
-        fs = 900 / (1 + brh)
+        fs = 900 / (1 + PlanScale)
         If ma.mh.InsatuFont = ma.ml.Ό() Then
             mojifont = New Font(ma.ml.kty(), fs, FontStyle.Regular)
         Else
@@ -117,13 +117,13 @@ Partial Public Class insatu
         moji = ma.ml.nrk()
         Disp43 = aa.MeasureString(moji, mojifont, 2000, sp)
         PX = ma.mh.PLeft - Disp43.Width / 2
-        ' The text flip turns bql into the lower frame edge, so the label sits just below it.
-        PY = bql + Disp43.Height / 2
+        ' The text flip turns PlanFrameHalfHeight into the lower frame edge, so the label sits just below it.
+        PY = PlanFrameHalfHeight + Disp43.Height / 2
         aa.DrawString(moji, mojifont, GRAPHBRS, PX, PY)
         moji = ma.ml.nrl()
         Disp43 = aa.MeasureString(moji, mojifont, 2000, sp)
 
-        PX = ma.mh.PLeft + bqk + 100
+        PX = ma.mh.PLeft + PlanFrameHalfWidth + 100
         PY = -Disp43.Height / 2
         aa.DrawString(moji, mojifont, GRAPHBRS, PX, PY)
 
@@ -131,7 +131,7 @@ Partial Public Class insatu
 
         GRAPHBRS = New SolidBrush(Color.Black)
 
-        fs = 600 / (1 + brh)
+        fs = 600 / (1 + PlanScale)
         If ma.mh.InsatuFont = ma.ml.Ό() Then
             mojifont = New Font(ma.ml.kty(), fs, FontStyle.Regular)
         Else
@@ -146,7 +146,7 @@ Partial Public Class insatu
         Do
             ' A zero or non-numeric GRID keeps w at 0, so only the 100-step cap ends the loop.
             w = Int(i * Val(ma.mh.GRID))
-            If w > bqk Then Exit Do
+            If w > PlanFrameHalfWidth Then Exit Do
 
             If j4 = 0 Then
                 j4 = 1
@@ -154,20 +154,20 @@ Partial Public Class insatu
                 moji = CStr(w)
                 Disp43 = aa.MeasureString(moji, mojifont, 2000, sp)
                 PX = ma.mh.PLeft + w - Disp43.Width / 2
-                PY = bql + Disp43.Height / 2
+                PY = PlanFrameHalfHeight + Disp43.Height / 2
                 aa.DrawString(moji, mojifont, GRAPHBRS, PX, PY)
                 moji = CStr(-w)
                 Disp43 = aa.MeasureString(moji, mojifont, 2000, sp)
                 PX = ma.mh.PLeft - w - Disp43.Width / 2
-                PY = bql + Disp43.Height / 2
+                PY = PlanFrameHalfHeight + Disp43.Height / 2
                 aa.DrawString(moji, mojifont, GRAPHBRS, PX, PY)
                 aa.ScaleTransform(1, -1)
 
                 GRAPHPEN = New Pen(Brushes.Black)
                 GRAPHPEN.DashStyle = Drawing2D.DashStyle.Dot
                 GRAPHPEN.Width = 10
-                aDoubleArray(1) = bqk
-                aDoubleArray(2) = bql
+                aDoubleArray(1) = PlanFrameHalfWidth
+                aDoubleArray(2) = PlanFrameHalfHeight
                 aDoubleArray(3) = w
                 aa.DrawLine(GRAPHPEN, aDoubleArray(3), -aDoubleArray(2), aDoubleArray(3), aDoubleArray(2))
                 aa.DrawLine(GRAPHPEN, -aDoubleArray(3), -aDoubleArray(2), -aDoubleArray(3), aDoubleArray(2))
@@ -182,20 +182,20 @@ Partial Public Class insatu
         i = 1
         Do
             w = Int(i * Val(ma.mh.GRID))
-            If w > bql Then Exit Do
+            If w > PlanFrameHalfHeight Then Exit Do
             If j4 = 0 Then
                 j4 = 1
                 aa.ScaleTransform(1, -1)
                 moji = CStr(w)
                 Disp43 = aa.MeasureString(moji, mojifont, 2000, sp)
-                PX = ma.mh.PLeft + bqk + 100
+                PX = ma.mh.PLeft + PlanFrameHalfWidth + 100
                 ' Under the text flip, y is negated, so the label for +w sits at -w and is centred
                 ' on its line.
                 PY = -w - Disp43.Height / 2
                 aa.DrawString(moji, mojifont, GRAPHBRS, PX, PY)
                 moji = CStr(-w)
                 Disp43 = aa.MeasureString(moji, mojifont, 2000, sp)
-                PX = ma.mh.PLeft + bqk + 100
+                PX = ma.mh.PLeft + PlanFrameHalfWidth + 100
                 PY = w - Disp43.Height / 2
                 aa.DrawString(moji, mojifont, GRAPHBRS, PX, PY)
                 aa.ScaleTransform(1, -1)
@@ -203,8 +203,8 @@ Partial Public Class insatu
                 GRAPHPEN = New Pen(Brushes.Black)
                 GRAPHPEN.DashStyle = Drawing2D.DashStyle.Dot
                 GRAPHPEN.Width = 10
-                aDoubleArray(1) = bqk
-                aDoubleArray(2) = bql
+                aDoubleArray(1) = PlanFrameHalfWidth
+                aDoubleArray(2) = PlanFrameHalfHeight
                 aDoubleArray(3) = w
                 aa.DrawLine(GRAPHPEN, -aDoubleArray(1), aDoubleArray(3), aDoubleArray(1), aDoubleArray(3))
                 aa.DrawLine(GRAPHPEN, -aDoubleArray(1), -aDoubleArray(3), aDoubleArray(1), -aDoubleArray(3))

@@ -3,7 +3,7 @@ Partial Public Class insatu
 
     ''' <summary>
     ''' Draws the report page frame with all coordinates in millimetres, and advances the page
-    ''' counter btg on every call that prints a number.
+    ''' counter RunningPageNo on every call that prints a number.
     ''' </summary>
     Private Sub pICON2(ByVal g As Graphics)
         Dim fnt As Font
@@ -21,14 +21,14 @@ Partial Public Class insatu
         g.PageUnit = GraphicsUnit.Millimeter
         ' Left-margin codes up to 5 pull the margin in from 20 mm (code 3 gives 17 mm); larger
         ' codes fall back to 15 mm, the same as code 5.
-        If bpu <= 5 Then
-            ma.mh.PLeft = 20 - bpu
+        If PrintableOffsetX <= 5 Then
+            ma.mh.PLeft = 20 - PrintableOffsetX
         Else
             ma.mh.PLeft = 15
         End If
         ' Top margin works the same way from 16 mm (code 2 gives 14 mm, above 5 gives 11 mm).
-        If bpv <= 5 Then
-            ma.mh.PTop = 16 - bpv
+        If PrintableOffsetY <= 5 Then
+            ma.mh.PTop = 16 - PrintableOffsetY
         Else
             ma.mh.PTop = 11
         End If
@@ -63,10 +63,10 @@ Partial Public Class insatu
         fontSize = 8
         fnt = New Font(ma.mh.InsatuFont, fontSize, FontStyle.Regular)
         x = ma.mh.PLeft
-        ' bto = 1.4 lowers the header by 5 mm and centres the background marks at x 205 instead of
-        ' 105; page-number placement tests bto = 1 instead, so other values take the Else branch
+        ' YousiBairitu = 1.4 lowers the header by 5 mm and centres the background marks at x 205 instead of
+        ' 105; page-number placement tests YousiBairitu = 1 instead, so other values take the Else branch
         ' in each test.
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             y = ma.mh.PTop - 5
         Else
             y = ma.mh.PTop - 10
@@ -74,7 +74,7 @@ Partial Public Class insatu
         g.DrawString(btv, fnt, Brushes.Black, x, y)
         btv = ma.mh.Komoku(0)
         x = ma.mh.PLeft
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             y = ma.mh.PTop - 2
         Else
             y = ma.mh.PTop - 7
@@ -84,7 +84,7 @@ Partial Public Class insatu
             If ma.mh.Komoku(7) <> "" Then
                 btv = ma.ml.sne() & ma.mh.Komoku(7)
                 x = ma.mh.PLeft
-                If bto = 1.4 Then
+                If YousiBairitu = 1.4 Then
                     y = ma.mh.PTop + 1
                 Else
                     y = ma.mh.PTop - 4
@@ -96,13 +96,13 @@ Partial Public Class insatu
             If ma.mh.Komoku(4) <> "" Then
                 btv = ma.ml.snf() & ma.mh.Komoku(4)
                 If ma.mh.Komoku(7) <> "" Then
-                    If bto = 1.4 Then
+                    If YousiBairitu = 1.4 Then
                         y = ma.mh.PTop + 4
                     Else
                         y = ma.mh.PTop - 1
                     End If
                 Else
-                    If bto = 1.4 Then
+                    If YousiBairitu = 1.4 Then
                         y = ma.mh.PTop + 1
                     Else
                         y = ma.mh.PTop - 4
@@ -112,7 +112,7 @@ Partial Public Class insatu
                 g.DrawString(btv, fnt, Brushes.Black, x, y)
             End If
         End If
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             fnt.Dispose()
             fontSize = 72
             fnt = New Font(ma.ml.Ό(), fontSize, FontStyle.Bold)
@@ -165,32 +165,32 @@ Partial Public Class insatu
         If Checkページ印刷.Checked = True Then
             ' A stored start number is used only when it is above the counter, so numbering never
             ' goes back; the counter then continues from it.
-            If (bpj = 31 And Check平面図.Checked = True) And bth(1) > 0 And bth(1) > btg Then
-                btv = ma.ml.nsy() & bth(1)
-                btg = bth(1)
-            ElseIf (bpj = 32 And Check金物一覧表.Checked = True And Check平面図金物.Checked = True) And bth(30) + 1 > 0 And bth(30) + 1 > btg Then
-                btv = ma.ml.nsy() & bth(30) + 1
-                btg = bth(30) + 1
-            ElseIf (bpj = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked = True) And bth(30) + 1 > 0 And bth(30) + 1 > btg Then
-                btv = ma.ml.nsy() & bth(30) + 1
-                btg = bth(30) + 1
+            If (bpj = 31 And Check平面図.Checked = True) And SectionStartPage(1) > 0 And SectionStartPage(1) > RunningPageNo Then
+                btv = ma.ml.nsy() & SectionStartPage(1)
+                RunningPageNo = SectionStartPage(1)
+            ElseIf (bpj = 32 And Check金物一覧表.Checked = True And Check平面図金物.Checked = True) And SectionStartPage(30) + 1 > 0 And SectionStartPage(30) + 1 > RunningPageNo Then
+                btv = ma.ml.nsy() & SectionStartPage(30) + 1
+                RunningPageNo = SectionStartPage(30) + 1
+            ElseIf (bpj = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked = True) And SectionStartPage(30) + 1 > 0 And SectionStartPage(30) + 1 > RunningPageNo Then
+                btv = ma.ml.nsy() & SectionStartPage(30) + 1
+                RunningPageNo = SectionStartPage(30) + 1
             ElseIf Check表紙.Checked = True Then
-                btv = ma.ml.nsy() & btg
+                btv = ma.ml.nsy() & RunningPageNo
             Else
                 ' A start number of zero, a negative one or non-numeric text leaves the counter
                 ' unchanged; otherwise it offsets it, so counter 3 with start 10 prints 12.
                 If Fix(Val(Text印刷開始番号.Text)) <= 0 Then
-                    btv = ma.ml.nsy() & btg
+                    btv = ma.ml.nsy() & RunningPageNo
                 Else
-                    btv = ma.ml.nsy() & (btg + Fix(Val(Text印刷開始番号.Text)) - 1)
+                    btv = ma.ml.nsy() & (RunningPageNo + Fix(Val(Text印刷開始番号.Text)) - 1)
                 End If
             End If
-            btg += 1
+            RunningPageNo += 1
             If Check頁印刷中央下.Checked = True Then   '頁を中央下に印刷
                 btv = btv & ma.ml.nsz()
                 ' The width is measured after the suffix is added, so centring includes it.
                 sz = g.MeasureString(btv, fnt, 1000, sf)
-                If bto = 1 Then
+                If YousiBairitu = 1 Then
                     x = (ma.mh.PLeft + 90) - (sz.Width / 2)
                 Else
                     x = (ma.mh.PLeft + 180) - (sz.Width / 2)
@@ -200,7 +200,7 @@ Partial Public Class insatu
                 g.DrawString(btv, fnt, Brushes.Black, x, y)
             Else
                 sz = g.MeasureString(btv, fnt, 1000, sf)
-                If bto = 1 Then
+                If YousiBairitu = 1 Then
                     ' The number is right-aligned to this edge.
                     x = (ma.mh.PLeft + 175) - sz.Width 'コラム1番目左
                 Else

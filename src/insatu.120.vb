@@ -68,9 +68,9 @@ Partial Public Class insatu
         ' An empty plan exits here before any font or transform work, so the area and wall-length
         ' lines are not drawn either.
         If ma.mh.LineCount = 0 Then Exit Sub
-        ' The label size is in the units of g and shrinks as brh grows: brh 0 gives 800, brh 1
-        ' gives 400 and brh 3 gives 200. brh must stay above -1 for the size to be positive.
-        fontSize = 800 / (1 + brh)
+        ' The label size is in the units of g and shrinks as PlanScale grows: PlanScale 0 gives 800, PlanScale 1
+        ' gives 400 and PlanScale 3 gives 200. PlanScale must stay above -1 for the size to be positive.
+        fontSize = 800 / (1 + PlanScale)
         If ma.mh.InsatuFont = ma.ml.Ό() Then
             fnt = New Font(ma.ml.kty(), fontSize, FontStyle.Regular)
         Else

@@ -24,7 +24,7 @@ Partial Public Class insatu
         Dim C, S, KobetuNo, Count As Integer
 
         Dim 文字接線 As Integer = 250
-        文字接線 = 1000 / (1 + brh)
+        文字接線 = 1000 / (1 + PlanScale)
         ' This Font constructor measures the size in points, and the label is then scaled by aa's
         ' transform along with the polygons.
         FontTitle = New Font(ma.ml.Ό(), 文字接線, FontStyle.Regular)

@@ -34,9 +34,9 @@ Partial Public Class insatu
         Dim pointX, pointY As Single
 
 
-        ' MojiPoint is an Integer, so the quotient is rounded. For example, brh = 1 gives 450, and
-        ' brh = 3 gives 225.
-        MojiPoint = 900 / (1 + brh)
+        ' MojiPoint is an Integer, so the quotient is rounded. For example, PlanScale = 1 gives 450, and
+        ' PlanScale = 3 gives 225.
+        MojiPoint = 900 / (1 + PlanScale)
 
         If mh.InsatuFont = ml.Ό Then
             MojiFont = New System.Drawing.Font(ml.kty, MojiPoint, System.Drawing.FontStyle.Regular)
@@ -55,19 +55,19 @@ Partial Public Class insatu
         If mh.Kaidate = 0 Then '回転無の場合
             myBrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0))) '線色の設定
 
-            MojiPoint = 1500 / (1 + brh)
+            MojiPoint = 1500 / (1 + PlanScale)
             MojiFont = New System.Drawing.Font(ml.kty, MojiPoint, System.Drawing.FontStyle.Regular)
 
             btv = ml.lqk
 
             aa2 = aa.MeasureString(btv, MojiFont, 3000, aa1)
 
-            pointX = (-bqk + 200)
-            pointY = (-bql - 400 - aa2.Height / 2)
+            pointX = (-PlanFrameHalfWidth + 200)
+            pointY = (-PlanFrameHalfHeight - 400 - aa2.Height / 2)
 
             aa.DrawString(btv, MojiFont, myBrush, pointX, pointY)
 
-            MojiPoint = 900 / (1 + brh)
+            MojiPoint = 900 / (1 + PlanScale)
 
             If mh.InsatuFont = ml.Ό Then
                 MojiFont = New System.Drawing.Font(ml.kty, MojiPoint, System.Drawing.FontStyle.Regular)
@@ -81,8 +81,8 @@ Partial Public Class insatu
 
             aa2 = aa.MeasureString(btv, MojiFont, 3000, aa1)
 
-            pointX = (-bqk + 800)
-            pointY = (-bql - 400 - aa2.Height / 2)
+            pointX = (-PlanFrameHalfWidth + 800)
+            pointY = (-PlanFrameHalfHeight - 400 - aa2.Height / 2)
 
             aa.DrawString(btv, MojiFont, myBrush, pointX, pointY)
 
@@ -93,20 +93,20 @@ Partial Public Class insatu
             If bpn = 1 Then
                 myBrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0))) '線色の設定
 
-                MojiPoint = 1500 / (1 + brh)
+                MojiPoint = 1500 / (1 + PlanScale)
                 MojiFont = New System.Drawing.Font(ml.kty, MojiPoint, System.Drawing.FontStyle.Regular)
 
                 btv = ml.lqk
 
                 aa2 = aa.MeasureString(btv, MojiFont, 3000, aa1)
 
-                pointX = (-bqk + 200)
-                pointY = (-bql - 400 - aa2.Height / 2)
+                pointX = (-PlanFrameHalfWidth + 200)
+                pointY = (-PlanFrameHalfHeight - 400 - aa2.Height / 2)
 
                 aa.DrawString(btv, MojiFont, myBrush, pointX, pointY)
 
                 myBrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0))) '線色の設定
-                MojiPoint = 900 / (1 + brh)
+                MojiPoint = 900 / (1 + PlanScale)
                 If mh.InsatuFont = ml.Ό Then
                     MojiFont = New System.Drawing.Font(ml.kty, MojiPoint, System.Drawing.FontStyle.Regular)
                 Else
@@ -115,24 +115,24 @@ Partial Public Class insatu
                 btv = ml.Λр
                 aa2 = aa.MeasureString(btv, MojiFont, 3000, aa1)
 
-                pointX = (-bqk + 800)
-                pointY = (-bql - 400 - aa2.Height / 2)
+                pointX = (-PlanFrameHalfWidth + 800)
+                pointY = (-PlanFrameHalfHeight - 400 - aa2.Height / 2)
 
                 aa.DrawString(btv, MojiFont, myBrush, pointX, pointY)
 
                 myBrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(100, 100, 100))) '線色の設定
-                MojiPoint = 1500 / (1 + brh)
+                MojiPoint = 1500 / (1 + PlanScale)
                 MojiFont = New System.Drawing.Font(ml.kty, MojiPoint, System.Drawing.FontStyle.Regular)
                 btv = ml.Λс
                 aa2 = aa.MeasureString(btv, MojiFont, 3000, aa1)
 
-                pointX = (-bqk + 2400)
-                pointY = (-bql - 400 - aa2.Height / 2)
+                pointX = (-PlanFrameHalfWidth + 2400)
+                pointY = (-PlanFrameHalfHeight - 400 - aa2.Height / 2)
 
                 aa.DrawString(btv, MojiFont, myBrush, pointX, pointY)
 
                 myBrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0))) '線色の設定
-                MojiPoint = 900 / (1 + brh)
+                MojiPoint = 900 / (1 + PlanScale)
                 If mh.InsatuFont = ml.Ό Then
                     MojiFont = New System.Drawing.Font(ml.kty, MojiPoint, System.Drawing.FontStyle.Regular)
                 Else
@@ -142,8 +142,8 @@ Partial Public Class insatu
 
                 aa2 = aa.MeasureString(btv, MojiFont, 3000, aa1)
 
-                pointX = (-bqk + 3000)
-                pointY = (-bql - 400 - aa2.Height / 2)
+                pointX = (-PlanFrameHalfWidth + 3000)
+                pointY = (-PlanFrameHalfHeight - 400 - aa2.Height / 2)
 
                 aa.DrawString(btv, MojiFont, myBrush, pointX, pointY)
 
@@ -152,7 +152,7 @@ Partial Public Class insatu
 
                 myBrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0))) '線色の設定
 
-                MojiPoint = 1500 / (1 + brh)
+                MojiPoint = 1500 / (1 + PlanScale)
                 ' Unlike the other branches, the large title here also follows InsatuFont.
                 If mh.InsatuFont = ml.Ό Then
                     MojiFont = New System.Drawing.Font(ml.kty, MojiPoint, System.Drawing.FontStyle.Regular)
@@ -164,12 +164,12 @@ Partial Public Class insatu
 
                 aa2 = aa.MeasureString(btv, MojiFont, 3000, aa1)
 
-                pointX = (-bqk + 200)
-                pointY = (-bql - 400 - aa2.Height / 2)
+                pointX = (-PlanFrameHalfWidth + 200)
+                pointY = (-PlanFrameHalfHeight - 400 - aa2.Height / 2)
 
                 aa.DrawString(btv, MojiFont, myBrush, pointX, pointY)
 
-                MojiPoint = 900 / (1 + brh)
+                MojiPoint = 900 / (1 + PlanScale)
 
                 If mh.InsatuFont = ml.Ό Then
                     MojiFont = New System.Drawing.Font(ml.kty, MojiPoint, System.Drawing.FontStyle.Regular)
@@ -183,8 +183,8 @@ Partial Public Class insatu
 
                 aa2 = aa.MeasureString(btv, MojiFont, 3000, aa1)
 
-                pointX = (-bqk + 800)
-                pointY = (-bql - 400 - aa2.Height / 2)
+                pointX = (-PlanFrameHalfWidth + 800)
+                pointY = (-PlanFrameHalfHeight - 400 - aa2.Height / 2)
 
                 aa.DrawString(btv, MojiFont, myBrush, pointX, pointY)
 
@@ -193,7 +193,7 @@ Partial Public Class insatu
 
         aa.ScaleTransform(1, -1)
 
-        ' Every name below uses this grey brush and the fixed 800 size, not brh.
+        ' Every name below uses this grey brush and the fixed 800 size, not PlanScale.
         myBrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(100, 100, 100))) '線色の設定
 
         MojiPoint = 800

@@ -83,19 +83,19 @@ Partial Public Class insatu
         txtpath = ""
 
         ' Output is cleared before the empty check, so an empty note leaves 31 blank lines and
-        ' bos 0.
+        ' WrappedLineCount 0.
         For i = 0 To 30
-            bor(i) = ""
+            WrappedTextLines(i) = ""
         Next
 
-        bos = 0
-        If bou = "" Then Exit Sub
+        WrappedLineCount = 0
+        If WrapSourceText = "" Then Exit Sub
 
         txtpath = TempPath & ml.Check0715
 
         ' The note goes through a file and LineInput, so it is split at its own line breaks first.
         FileOpen(1, txtpath, OpenMode.Output)
-        Print(1, bou)
+        Print(1, WrapSourceText)
         FileClose(1)
 
         k = 0
@@ -123,32 +123,32 @@ Partial Public Class insatu
 
 
             ' Width is counted in bytes of the system default code page, so a double-byte
-            ' character counts 2. With bot 10, six such characters (12 bytes) must be split.
+            ' character counts 2. With WrapByteWidth 10, six such characters (12 bytes) must be split.
             bytewidth = System.Text.Encoding.Default.GetByteCount(tmpString(l))
 
-            If bytewidth > bot Then
+            If bytewidth > WrapByteWidth Then
                 tmpstrwidth = 0
 
                 For m = 1 To Len(tmpString(l))
                     tmpstrwidth = tmpstrwidth + System.Text.Encoding.Default.GetByteCount(Mid(tmpString(l), m, 1))
 
-                    ' Reaching bot exactly keeps the character. Overshooting drops it, so
-                    ' with bot 9 and double-byte text, only 4 characters (8 bytes) are kept.
-                    If tmpstrwidth = bot Then
-                        bor(i) = Strings.Left(tmpString(l), m)
+                    ' Reaching WrapByteWidth exactly keeps the character. Overshooting drops it, so
+                    ' with WrapByteWidth 9 and double-byte text, only 4 characters (8 bytes) are kept.
+                    If tmpstrwidth = WrapByteWidth Then
+                        WrappedTextLines(i) = Strings.Left(tmpString(l), m)
                         Exit For
-                    ElseIf tmpstrwidth > bot Then
-                        bor(i) = Strings.Left(tmpString(l), m - 1)
+                    ElseIf tmpstrwidth > WrapByteWidth Then
+                        WrappedTextLines(i) = Strings.Left(tmpString(l), m - 1)
                         Exit For
                     End If
                 Next
 
                 ' The remainder goes back into tmpString(l), and l is then stepped back, so the
                 ' same long line is wrapped again until what is left fits.
-                tmpString(l) = LTrim(Mid(tmpString(l), Len(bor(i)) + 1))
+                tmpString(l) = LTrim(Mid(tmpString(l), Len(WrappedTextLines(i)) + 1))
 
                 i = i + 1
-                bos = i
+                WrappedLineCount = i
 
                 ' Output stops at 30 lines, dropping any remaining text.
                 If i = 30 Then
@@ -161,9 +161,9 @@ Partial Public Class insatu
             ElseIf i = 30 Then
                 Exit For
             Else
-                bor(i) = tmpString(l)
+                WrappedTextLines(i) = tmpString(l)
                 i = i + 1
-                bos = i
+                WrappedLineCount = i
             End If
 
         Next
@@ -172,65 +172,65 @@ Partial Public Class insatu
         ' again a closing mark.
         For x = 0 To 1
             '二行目以降で改行がない文字列を改行が無い文字列の後ろに移す
-            For i = 1 To bos - 1
+            For i = 1 To WrappedLineCount - 1
                 ' A line starting with a closing mark hands that character to the previous line.
                 ' Each line from i on then drops its first character and takes the next line's
                 ' first.
-                If Strings.Left(bor(i), 1) = "～" Then
-                    bor(i - 1) = bor(i - 1) & Strings.Left(bor(i), 1)
-                    For j = 0 To bos - 1
-                        If j = bos - 1 Then
-                            bor(i + j) = Mid(bor(i + j), 2)
+                If Strings.Left(WrappedTextLines(i), 1) = "～" Then
+                    WrappedTextLines(i - 1) = WrappedTextLines(i - 1) & Strings.Left(WrappedTextLines(i), 1)
+                    For j = 0 To WrappedLineCount - 1
+                        If j = WrappedLineCount - 1 Then
+                            WrappedTextLines(i + j) = Mid(WrappedTextLines(i + j), 2)
                         Else
-                            bor(i + j) = (Mid(bor(i + j), 2)) & (Strings.Left(bor(i + j + 1), 1))
+                            WrappedTextLines(i + j) = (Mid(WrappedTextLines(i + j), 2)) & (Strings.Left(WrappedTextLines(i + j + 1), 1))
                         End If
                     Next
                 End If
-                If Strings.Left(bor(i), 1) = "）" Then
-                    bor(i - 1) = bor(i - 1) & Strings.Left(bor(i), 1)
-                    For j = 0 To bos - 1
-                        If j = bos - 1 Then
-                            bor(i + j) = Mid(bor(i + j), 2)
+                If Strings.Left(WrappedTextLines(i), 1) = "）" Then
+                    WrappedTextLines(i - 1) = WrappedTextLines(i - 1) & Strings.Left(WrappedTextLines(i), 1)
+                    For j = 0 To WrappedLineCount - 1
+                        If j = WrappedLineCount - 1 Then
+                            WrappedTextLines(i + j) = Mid(WrappedTextLines(i + j), 2)
                         Else
-                            bor(i + j) = (Mid(bor(i + j), 2)) & (Strings.Left(bor(i + j + 1), 1))
+                            WrappedTextLines(i + j) = (Mid(WrappedTextLines(i + j), 2)) & (Strings.Left(WrappedTextLines(i + j + 1), 1))
                         End If
                     Next
                 End If
-                If Strings.Left(bor(i), 1) = "〕" Then
-                    bor(i - 1) = bor(i - 1) & Strings.Left(bor(i), 1)
-                    For j = 0 To bos - 1
-                        If j = bos - 1 Then
-                            bor(i + j) = Mid(bor(i + j), 2)
+                If Strings.Left(WrappedTextLines(i), 1) = "〕" Then
+                    WrappedTextLines(i - 1) = WrappedTextLines(i - 1) & Strings.Left(WrappedTextLines(i), 1)
+                    For j = 0 To WrappedLineCount - 1
+                        If j = WrappedLineCount - 1 Then
+                            WrappedTextLines(i + j) = Mid(WrappedTextLines(i + j), 2)
                         Else
-                            bor(i + j) = (Mid(bor(i + j), 2)) & (Strings.Left(bor(i + j + 1), 1))
+                            WrappedTextLines(i + j) = (Mid(WrappedTextLines(i + j), 2)) & (Strings.Left(WrappedTextLines(i + j + 1), 1))
                         End If
                     Next
                 End If
-                If Strings.Left(bor(i), 1) = "］" Then
-                    bor(i - 1) = bor(i - 1) & Strings.Left(bor(i), 1)
-                    For j = 0 To bos - 1
-                        If j = bos - 1 Then
-                            bor(i + j) = Mid(bor(i + j), 2)
+                If Strings.Left(WrappedTextLines(i), 1) = "］" Then
+                    WrappedTextLines(i - 1) = WrappedTextLines(i - 1) & Strings.Left(WrappedTextLines(i), 1)
+                    For j = 0 To WrappedLineCount - 1
+                        If j = WrappedLineCount - 1 Then
+                            WrappedTextLines(i + j) = Mid(WrappedTextLines(i + j), 2)
                         Else
-                            bor(i + j) = (Mid(bor(i + j), 2)) & (Strings.Left(bor(i + j + 1), 1))
+                            WrappedTextLines(i + j) = (Mid(WrappedTextLines(i + j), 2)) & (Strings.Left(WrappedTextLines(i + j + 1), 1))
                         End If
                     Next
                 End If
-                If Strings.Left(bor(i), 1) = "］" Then
-                    bor(i - 1) = bor(i - 1) & Strings.Left(bor(i), 1)
-                    For j = 0 To bos - 1
-                        If j = bos - 1 Then
-                            bor(i + j) = Mid(bor(i + j), 2)
+                If Strings.Left(WrappedTextLines(i), 1) = "］" Then
+                    WrappedTextLines(i - 1) = WrappedTextLines(i - 1) & Strings.Left(WrappedTextLines(i), 1)
+                    For j = 0 To WrappedLineCount - 1
+                        If j = WrappedLineCount - 1 Then
+                            WrappedTextLines(i + j) = Mid(WrappedTextLines(i + j), 2)
                         Else
-                            bor(i + j) = (Mid(bor(i + j), 2)) & (Strings.Left(bor(i + j + 1), 1))
+                            WrappedTextLines(i + j) = (Mid(WrappedTextLines(i + j), 2)) & (Strings.Left(WrappedTextLines(i + j + 1), 1))
                         End If
                     Next
                 End If
             Next
         Next
 
-        If bos > 30 Then
-            bos = 30
+        If WrappedLineCount > 30 Then
+            WrappedLineCount = 30
         End If
 
     End Sub

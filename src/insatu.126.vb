@@ -149,9 +149,9 @@ from: '屋根セット
         g.DrawString(str1, fnt, System.Drawing.Brushes.Black, x, y)
 
         bqx = bqx + 2
-        ' bqz marks the top rule of this table. The column rules are drawn only after the last
-        ' row, from bqz down to the final bqx, because the table height is not known until then.
-        bqz = bqx
+        ' ColumnLineTopY marks the top rule of this table. The column rules are drawn only after the last
+        ' row, from ColumnLineTopY down to the final bqx, because the table height is not known until then.
+        ColumnLineTopY = bqx
         g.DrawLine(linePen, ma.mh.PLeft, bqx, ma.mh.PLeft + 180, bqx)
 
         '縦線にあわせラベル作成。
@@ -393,18 +393,18 @@ from: '屋根セット
         linePen.Width = 0.1
         g.DrawLine(linePen, ma.mh.PLeft, bqx, ma.mh.PLeft + 180, bqx)
 
-        g.DrawLine(linePen, ma.mh.PLeft + 18, bqz, ma.mh.PLeft + 18, bqx)
-        g.DrawLine(linePen, ma.mh.PLeft + 36, bqz, ma.mh.PLeft + 36, bqx)
-        g.DrawLine(linePen, ma.mh.PLeft + 54, bqz, ma.mh.PLeft + 54, bqx)
-        g.DrawLine(linePen, ma.mh.PLeft + 72, bqz, ma.mh.PLeft + 72, bqx)
-        g.DrawLine(linePen, ma.mh.PLeft + 90, bqz, ma.mh.PLeft + 90, bqx)
-        g.DrawLine(linePen, ma.mh.PLeft + 108, bqz, ma.mh.PLeft + 108, bqx)
-        g.DrawLine(linePen, ma.mh.PLeft + 126, bqz, ma.mh.PLeft + 126, bqx)
-        g.DrawLine(linePen, ma.mh.PLeft + 144, bqz, ma.mh.PLeft + 144, bqx)
-        g.DrawLine(linePen, ma.mh.PLeft + 162, bqz, ma.mh.PLeft + 162, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 18, ColumnLineTopY, ma.mh.PLeft + 18, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 36, ColumnLineTopY, ma.mh.PLeft + 36, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 54, ColumnLineTopY, ma.mh.PLeft + 54, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 72, ColumnLineTopY, ma.mh.PLeft + 72, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 90, ColumnLineTopY, ma.mh.PLeft + 90, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 108, ColumnLineTopY, ma.mh.PLeft + 108, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 126, ColumnLineTopY, ma.mh.PLeft + 126, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 144, ColumnLineTopY, ma.mh.PLeft + 144, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 162, ColumnLineTopY, ma.mh.PLeft + 162, bqx)
 
         '==（柱負担荷重）=========================================================
-        bqz = bqx '先にBQXをbqzに入れておかないといけません
+        ColumnLineTopY = bqx '先にBQXをbqzに入れておかないといけません
 
         bqx = bqx + 2
 
@@ -571,15 +571,15 @@ from: '屋根セット
 
 
         linePen.Width = 0.1
-        g.DrawLine(linePen, ma.mh.PLeft + 18, bqz, ma.mh.PLeft + 18, bqx)
-        g.DrawLine(linePen, ma.mh.PLeft + 36, bqz, ma.mh.PLeft + 36, bqx)
-        g.DrawLine(linePen, ma.mh.PLeft + 54, bqz, ma.mh.PLeft + 54, bqx)
-        g.DrawLine(linePen, ma.mh.PLeft + 72, bqz, ma.mh.PLeft + 72, bqx)
-        g.DrawLine(linePen, ma.mh.PLeft + 90, bqz, ma.mh.PLeft + 90, bqx)
-        g.DrawLine(linePen, ma.mh.PLeft + 108, bqz, ma.mh.PLeft + 108, bqx)
-        g.DrawLine(linePen, ma.mh.PLeft + 126, bqz, ma.mh.PLeft + 126, bqx)
-        g.DrawLine(linePen, ma.mh.PLeft + 144, bqz, ma.mh.PLeft + 144, bqx)
-        g.DrawLine(linePen, ma.mh.PLeft + 162, bqz, ma.mh.PLeft + 162, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 18, ColumnLineTopY, ma.mh.PLeft + 18, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 36, ColumnLineTopY, ma.mh.PLeft + 36, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 54, ColumnLineTopY, ma.mh.PLeft + 54, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 72, ColumnLineTopY, ma.mh.PLeft + 72, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 90, ColumnLineTopY, ma.mh.PLeft + 90, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 108, ColumnLineTopY, ma.mh.PLeft + 108, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 126, ColumnLineTopY, ma.mh.PLeft + 126, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 144, ColumnLineTopY, ma.mh.PLeft + 144, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 162, ColumnLineTopY, ma.mh.PLeft + 162, bqx)
         bqx = bqx + 2
         '==（柱負担荷重）========================ここまで================================
 L1:
@@ -603,7 +603,7 @@ L1:
         g.DrawString(str1, fnt, System.Drawing.Brushes.Black, x, y)
 
         bqx = bqx + 2
-        bqz = bqx
+        ColumnLineTopY = bqx
         g.DrawLine(linePen, ma.mh.PLeft, bqx, ma.mh.PLeft + 180, bqx)
 
         bqx = bqx + 2
@@ -715,7 +715,7 @@ L1:
 
 
         bqx = bqx + 2
-        bqz = bqx
+        ColumnLineTopY = bqx
         g.DrawLine(linePen, ma.mh.PLeft, bqx, ma.mh.PLeft + 180, bqx)
 
         bqx = bqx + 2
@@ -894,18 +894,18 @@ L1:
         linePen.Width = 0.3
         g.DrawLine(linePen, ma.mh.PLeft, bqx, ma.mh.PLeft + 180, bqx)
 
-        ' The rules at 144 and 54 start 4 mm above bqz, on the rule above the title row, so they
+        ' The rules at 144 and 54 start 4 mm above ColumnLineTopY, on the rule above the title row, so they
         ' also divide the side-by-side titles. The 144 mm rule is drawn with the heavy pen.
-        g.DrawLine(linePen, ma.mh.PLeft + 144, bqz - 4, ma.mh.PLeft + 144, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 144, ColumnLineTopY - 4, ma.mh.PLeft + 144, bqx)
         linePen.Width = 0.1
-        g.DrawLine(linePen, ma.mh.PLeft + 18, bqz, ma.mh.PLeft + 18, bqx)
-        g.DrawLine(linePen, ma.mh.PLeft + 36, bqz, ma.mh.PLeft + 36, bqx)
-        g.DrawLine(linePen, ma.mh.PLeft + 54, bqz - 4, ma.mh.PLeft + 54, bqx)
-        g.DrawLine(linePen, ma.mh.PLeft + 72, bqz, ma.mh.PLeft + 72, bqx)
-        g.DrawLine(linePen, ma.mh.PLeft + 90, bqz, ma.mh.PLeft + 90, bqx)
-        g.DrawLine(linePen, ma.mh.PLeft + 108, bqz, ma.mh.PLeft + 108, bqx)
-        g.DrawLine(linePen, ma.mh.PLeft + 126, bqz, ma.mh.PLeft + 126, bqx)
-        g.DrawLine(linePen, ma.mh.PLeft + 162, bqz, ma.mh.PLeft + 162, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 18, ColumnLineTopY, ma.mh.PLeft + 18, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 36, ColumnLineTopY, ma.mh.PLeft + 36, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 54, ColumnLineTopY - 4, ma.mh.PLeft + 54, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 72, ColumnLineTopY, ma.mh.PLeft + 72, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 90, ColumnLineTopY, ma.mh.PLeft + 90, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 108, ColumnLineTopY, ma.mh.PLeft + 108, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 126, ColumnLineTopY, ma.mh.PLeft + 126, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 162, ColumnLineTopY, ma.mh.PLeft + 162, bqx)
         bqx = bqx + 2
 
 
@@ -981,7 +981,7 @@ L2:
         tmp = 0
         '==（外壁）================================================
         bqx = bqx + 2
-        bqz = bqx
+        ColumnLineTopY = bqx
         g.DrawLine(linePen, ma.mh.PLeft, bqx, ma.mh.PLeft + 180, bqx)
         bqx = bqx + 2
         '１段目文字列作成
@@ -1269,15 +1269,15 @@ L2:
         linePen.Width = 0.3
         g.DrawLine(linePen, ma.mh.PLeft, bqx, ma.mh.PLeft + 180, bqx)
         linePen.Width = 0.1
-        g.DrawLine(linePen, ma.mh.PLeft + 18, bqz, ma.mh.PLeft + 18, bqx)
-        g.DrawLine(linePen, ma.mh.PLeft + 36, bqz, ma.mh.PLeft + 36, bqx)
-        g.DrawLine(linePen, ma.mh.PLeft + 54, bqz, ma.mh.PLeft + 54, bqx)
-        g.DrawLine(linePen, ma.mh.PLeft + 72, bqz, ma.mh.PLeft + 72, bqx)
-        g.DrawLine(linePen, ma.mh.PLeft + 90, bqz, ma.mh.PLeft + 90, bqx)
-        g.DrawLine(linePen, ma.mh.PLeft + 108, bqz, ma.mh.PLeft + 108, bqx)
-        g.DrawLine(linePen, ma.mh.PLeft + 126, bqz, ma.mh.PLeft + 126, bqx)
-        g.DrawLine(linePen, ma.mh.PLeft + 144, bqz, ma.mh.PLeft + 144, bqx)
-        g.DrawLine(linePen, ma.mh.PLeft + 162, bqz, ma.mh.PLeft + 162, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 18, ColumnLineTopY, ma.mh.PLeft + 18, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 36, ColumnLineTopY, ma.mh.PLeft + 36, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 54, ColumnLineTopY, ma.mh.PLeft + 54, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 72, ColumnLineTopY, ma.mh.PLeft + 72, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 90, ColumnLineTopY, ma.mh.PLeft + 90, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 108, ColumnLineTopY, ma.mh.PLeft + 108, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 126, ColumnLineTopY, ma.mh.PLeft + 126, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 144, ColumnLineTopY, ma.mh.PLeft + 144, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 162, ColumnLineTopY, ma.mh.PLeft + 162, bqx)
         '==（外壁）================================================
 
         bqx = bqx + 2
@@ -1320,7 +1320,7 @@ L2:
         g.DrawString(str1, fnt, System.Drawing.Brushes.Black, x, y)
 
         bqx = bqx + 2
-        bqz = bqx
+        ColumnLineTopY = bqx
         g.DrawLine(linePen, ma.mh.PLeft, bqx, ma.mh.PLeft + 180, bqx)
 
 
@@ -1573,15 +1573,15 @@ L2:
         linePen.Width = 0.3
         g.DrawLine(linePen, ma.mh.PLeft, bqx, ma.mh.PLeft + 180, bqx)
         linePen.Width = 0.1
-        g.DrawLine(linePen, ma.mh.PLeft + 18, bqz, ma.mh.PLeft + 18, bqx)
-        g.DrawLine(linePen, ma.mh.PLeft + 36, bqz, ma.mh.PLeft + 36, bqx)
-        g.DrawLine(linePen, ma.mh.PLeft + 54, bqz, ma.mh.PLeft + 54, bqx)
-        g.DrawLine(linePen, ma.mh.PLeft + 72, bqz, ma.mh.PLeft + 72, bqx)
-        g.DrawLine(linePen, ma.mh.PLeft + 90, bqz, ma.mh.PLeft + 90, bqx)
-        g.DrawLine(linePen, ma.mh.PLeft + 108, bqz, ma.mh.PLeft + 108, bqx)
-        g.DrawLine(linePen, ma.mh.PLeft + 126, bqz, ma.mh.PLeft + 126, bqx)
-        g.DrawLine(linePen, ma.mh.PLeft + 144, bqz, ma.mh.PLeft + 144, bqx)
-        g.DrawLine(linePen, ma.mh.PLeft + 162, bqz, ma.mh.PLeft + 162, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 18, ColumnLineTopY, ma.mh.PLeft + 18, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 36, ColumnLineTopY, ma.mh.PLeft + 36, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 54, ColumnLineTopY, ma.mh.PLeft + 54, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 72, ColumnLineTopY, ma.mh.PLeft + 72, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 90, ColumnLineTopY, ma.mh.PLeft + 90, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 108, ColumnLineTopY, ma.mh.PLeft + 108, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 126, ColumnLineTopY, ma.mh.PLeft + 126, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 144, ColumnLineTopY, ma.mh.PLeft + 144, bqx)
+        g.DrawLine(linePen, ma.mh.PLeft + 162, ColumnLineTopY, ma.mh.PLeft + 162, bqx)
 
         '==（積雪）
         If maincad.Radio積雪有.Checked = True Then
@@ -1664,7 +1664,7 @@ L2:
             g.DrawString(str1, fnt, System.Drawing.Brushes.Black, x, y)
             '==（床・小屋裏面積の開きあり）
             bqx = bqx + 2
-            bqz = bqx
+            ColumnLineTopY = bqx
             g.DrawLine(linePen, ma.mh.PLeft, bqx, ma.mh.PLeft + 180, bqx)
 
             bqx = bqx + 2
@@ -2027,15 +2027,15 @@ L2:
             linePen.Width = 0.3
             g.DrawLine(linePen, ma.mh.PLeft, bqx, ma.mh.PLeft + 180, bqx)
             linePen.Width = 0.1
-            g.DrawLine(linePen, ma.mh.PLeft + 18, bqz, ma.mh.PLeft + 18, bqx)
-            g.DrawLine(linePen, ma.mh.PLeft + 36, bqz, ma.mh.PLeft + 36, bqx)
-            g.DrawLine(linePen, ma.mh.PLeft + 54, bqz, ma.mh.PLeft + 54, bqx)
-            g.DrawLine(linePen, ma.mh.PLeft + 72, bqz, ma.mh.PLeft + 72, bqx)
-            g.DrawLine(linePen, ma.mh.PLeft + 90, bqz, ma.mh.PLeft + 90, bqx)
-            g.DrawLine(linePen, ma.mh.PLeft + 108, bqz, ma.mh.PLeft + 108, bqx)
-            g.DrawLine(linePen, ma.mh.PLeft + 126, bqz, ma.mh.PLeft + 126, bqx)
-            g.DrawLine(linePen, ma.mh.PLeft + 144, bqz, ma.mh.PLeft + 144, bqx)
-            g.DrawLine(linePen, ma.mh.PLeft + 162, bqz, ma.mh.PLeft + 162, bqx)
+            g.DrawLine(linePen, ma.mh.PLeft + 18, ColumnLineTopY, ma.mh.PLeft + 18, bqx)
+            g.DrawLine(linePen, ma.mh.PLeft + 36, ColumnLineTopY, ma.mh.PLeft + 36, bqx)
+            g.DrawLine(linePen, ma.mh.PLeft + 54, ColumnLineTopY, ma.mh.PLeft + 54, bqx)
+            g.DrawLine(linePen, ma.mh.PLeft + 72, ColumnLineTopY, ma.mh.PLeft + 72, bqx)
+            g.DrawLine(linePen, ma.mh.PLeft + 90, ColumnLineTopY, ma.mh.PLeft + 90, bqx)
+            g.DrawLine(linePen, ma.mh.PLeft + 108, ColumnLineTopY, ma.mh.PLeft + 108, bqx)
+            g.DrawLine(linePen, ma.mh.PLeft + 126, ColumnLineTopY, ma.mh.PLeft + 126, bqx)
+            g.DrawLine(linePen, ma.mh.PLeft + 144, ColumnLineTopY, ma.mh.PLeft + 144, bqx)
+            g.DrawLine(linePen, ma.mh.PLeft + 162, ColumnLineTopY, ma.mh.PLeft + 162, bqx)
         End If
 ' End of a storey pass. A single-storey sheet (Kaidate 0) finishes after one pass. When Kaidate is
 ' 1 or 2 and storey 1 has just been drawn, floorNo becomes 2 and control jumps back to the roof

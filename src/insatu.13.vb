@@ -162,12 +162,12 @@ Partial Public Class insatu
                                     GG.DrawRectangle(pn, sRect)
                                 End If
 
-                                ' Text size shrinks as brh grows. brh 0 gives 800 and brh 1 gives
-                                ' 400; with bto 1.4 the 400 becomes Fix(285.7) = 285. 1 + brh must
+                                ' Text size shrinks as PlanScale grows. PlanScale 0 gives 800 and PlanScale 1 gives
+                                ' 400; with YousiBairitu 1.4 the 400 becomes Fix(285.7) = 285. 1 + PlanScale must
                                 ' be positive, because the Font constructor rejects a size that is
                                 ' zero, negative or infinite.
-                                FontSizeX = 800 / (1 + brh)
-                                If bto = 1.4 Then : FontSizeX = Fix(FontSizeX / 1.4) : End If
+                                FontSizeX = 800 / (1 + PlanScale)
+                                If YousiBairitu = 1.4 Then : FontSizeX = Fix(FontSizeX / 1.4) : End If
                                 ' A new Font is built for every shape drawn. The family is
                                 ' ma.ml.kty() or ma.ml.nri(), chosen by comparing InsatuFont with
                                 ' ma.ml.Ό().
@@ -179,9 +179,9 @@ Partial Public Class insatu
                                 End If
 
                                 ' The name is written only when bta is False, or bta is True with
-                                ' btt 1, and column 14 of this line is not 1. The check box is
+                                ' 性能室名表示Flg 1, and column 14 of this line is not 1. The check box is
                                 ' tested only after that.
-                                If (bta = False Or (bta = True And btt = 1)) And ma.mh.CadData(K, 14) <> 1 Then
+                                If (bta = False Or (bta = True And 性能室名表示Flg = 1)) And ma.mh.CadData(K, 14) <> 1 Then
                                     ' Y is flipped only around the text. In the flipped space a
                                     ' point y maps to -y, so the label's Y below is negated to
                                     ' land on the shape's centre. The second ScaleTransform(1, -1)
@@ -299,8 +299,8 @@ Partial Public Class insatu
                             GG.DrawPolygon(pn, Points)
 
                             ' Same size and font rule as for plain walls.
-                            FontSizeX = 800 / (1 + brh)
-                            If bto = 1.4 Then : FontSizeX = Fix(FontSizeX / 1.4) : End If
+                            FontSizeX = 800 / (1 + PlanScale)
+                            If YousiBairitu = 1.4 Then : FontSizeX = Fix(FontSizeX / 1.4) : End If
                             MOJIfont.Dispose()
                             If ma.mh.InsatuFont = ma.ml.Ό() Then
                                 MOJIfont = New Font(ma.ml.kty(), FontSizeX, FontStyle.Regular)
@@ -308,7 +308,7 @@ Partial Public Class insatu
                                 MOJIfont = New Font(ma.ml.nri(), FontSizeX, FontStyle.Regular)
                             End If
 
-                            If (bta = False Or (bta = True And btt = 1)) And ma.mh.CadData(K, 14) <> 1 Then
+                            If (bta = False Or (bta = True And 性能室名表示Flg = 1)) And ma.mh.CadData(K, 14) <> 1 Then
                                 GG.ScaleTransform(1, -1)
                                 If Check室名表示.Checked = True Then
                                     btv = ma.mh.CadData(K, 5) : stringsize = GG.MeasureString(btv, MOJIfont, 2000, stringformat)
@@ -398,15 +398,15 @@ Partial Public Class insatu
                                 GG.FillPolygon(BBRSh, Points)
                             End If
                             GG.DrawPolygon(pn, Points)
-                            FontSizeX = 800 / (1 + brh)
-                            If bto = 1.4 Then : FontSizeX = Fix(FontSizeX / 1.4) : End If
+                            FontSizeX = 800 / (1 + PlanScale)
+                            If YousiBairitu = 1.4 Then : FontSizeX = Fix(FontSizeX / 1.4) : End If
                             MOJIfont.Dispose()
                             If ma.mh.InsatuFont = ma.ml.Ό() Then
                                 MOJIfont = New Font(ma.ml.kty(), FontSizeX, FontStyle.Regular)
                             Else
                                 MOJIfont = New Font(ma.ml.nri(), FontSizeX, FontStyle.Regular)
                             End If
-                            If (bta = False Or (bta = True And btt = 1)) And ma.mh.SitumeiHyoji <> 1 Then
+                            If (bta = False Or (bta = True And 性能室名表示Flg = 1)) And ma.mh.SitumeiHyoji <> 1 Then
                                 GG.ScaleTransform(1, -1)
                                 If Check室名表示.Checked = True Then
                                     btv = ma.mh.CadData(K, 5) : stringsize = GG.MeasureString(btv, MOJIfont, 2000, stringformat)
@@ -981,8 +981,8 @@ Partial Public Class insatu
                     GG.DrawPolygon(pn, Points)
 
                     ' Same size and font rule as for plain walls.
-                    FontSizeX = 800 / (1 + brh)
-                    If bto = 1.4 Then : FontSizeX = Fix(FontSizeX / 1.4) : End If
+                    FontSizeX = 800 / (1 + PlanScale)
+                    If YousiBairitu = 1.4 Then : FontSizeX = Fix(FontSizeX / 1.4) : End If
                     MOJIfont.Dispose()
                     If ma.mh.InsatuFont = ma.ml.Ό() Then
                         MOJIfont = New Font(ma.ml.kty(), FontSizeX, FontStyle.Regular)
@@ -990,9 +990,9 @@ Partial Public Class insatu
                         MOJIfont = New Font(ma.ml.nri(), FontSizeX, FontStyle.Regular)
                     End If
 
-                    ' This label is not gated by Check室名表示. Only bta, btt and the first line's
+                    ' This label is not gated by Check室名表示. Only bta, 性能室名表示Flg and the first line's
                     ' column 14 decide it.
-                    If (bta = False Or (bta = True And btt = 1)) And ma.mh.SitumeiHyoji <> 1 Then
+                    If (bta = False Or (bta = True And 性能室名表示Flg = 1)) And ma.mh.SitumeiHyoji <> 1 Then
                         GG.ScaleTransform(1, -1)
                         ' The layout width here is 3000, so raised-floor names wrap later than
                         ' wall and column names, which use 2000.

@@ -16,10 +16,10 @@ Partial Public Class insatu
         Dim y As Single
         Dim strFormat As New StringFormat
         pageGraphics.PageUnit = GraphicsUnit.Millimeter
-        ' Coordinates are millimetres. A bpu or bpv of 5 or less pulls the margin in (bpu=3 gives
+        ' Coordinates are millimetres. A PrintableOffsetX or PrintableOffsetY of 5 or less pulls the margin in (PrintableOffsetX=3 gives
         ' a left margin of 17), and larger values fix it at 15 and 11.
-        If bpu <= 5 Then ma.mh.PLeft = 20 - bpu Else ma.mh.PLeft = 15
-        If bpv <= 5 Then ma.mh.PTop = 16 - bpv Else ma.mh.PTop = 11
+        If PrintableOffsetX <= 5 Then ma.mh.PLeft = 20 - PrintableOffsetX Else ma.mh.PLeft = 15
+        If PrintableOffsetY <= 5 Then ma.mh.PTop = 16 - PrintableOffsetY Else ma.mh.PTop = 11
         ' A bottom-centre page number moves the whole layout 4 mm left.
         If (Check頁印刷中央下.Checked = True) Then
             ma.mh.PLeft = ma.mh.PLeft - 4
@@ -65,8 +65,8 @@ Partial Public Class insatu
         drawFont = New Font(ma.mh.InsatuFont, fontSize, FontStyle.Regular)
         x = ma.mh.PLeft
 
-        ' With bto = 1.4 every header line sits 5 mm lower, and the lines stay 3 mm apart.
-        If bto = 1.4 Then
+        ' With YousiBairitu = 1.4 every header line sits 5 mm lower, and the lines stay 3 mm apart.
+        If YousiBairitu = 1.4 Then
             y = ma.mh.PTop - 5
         Else
             y = ma.mh.PTop - 10
@@ -76,7 +76,7 @@ Partial Public Class insatu
 
         btv = ma.mh.Komoku(0)
         x = ma.mh.PLeft
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             y = ma.mh.PTop - 2
         Else
             y = ma.mh.PTop - 7
@@ -86,7 +86,7 @@ Partial Public Class insatu
             If ma.mh.Komoku(7) <> "" Then
                 btv = ma.ml.sne() & ma.mh.Komoku(7)
                 x = ma.mh.PLeft
-                If bto = 1.4 Then
+                If YousiBairitu = 1.4 Then
                     y = ma.mh.PTop + 1
                 Else
                     y = ma.mh.PTop - 4
@@ -97,13 +97,13 @@ Partial Public Class insatu
                 btv = ma.ml.snf() & ma.mh.Komoku(4)
                 ' When Komoku(7) is empty, Komoku(4) moves up into its line.
                 If ma.mh.Komoku(7) <> "" Then
-                    If bto = 1.4 Then
+                    If YousiBairitu = 1.4 Then
                         y = ma.mh.PTop + 4
                     Else
                         y = ma.mh.PTop - 1
                     End If
                 Else
-                    If bto = 1.4 Then
+                    If YousiBairitu = 1.4 Then
                         y = ma.mh.PTop + 1
                     Else
                         y = ma.mh.PTop - 4
@@ -116,7 +116,7 @@ Partial Public Class insatu
         ' The watermark is drawn five times, 50 mm apart from PTop+40 to PTop+240, each copy
         ' centred on x=205 (or 105) and on its own y.
         drawFont.Dispose()
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             fontSize = 72.0!
             drawFont = New Font(ma.ml.Ό(), fontSize, FontStyle.Bold)
             btw = ma.ml.sng()
@@ -167,34 +167,34 @@ Partial Public Class insatu
         drawFont.Dispose()
         drawFont = New Font(ma.mh.InsatuFont, fontSize, FontStyle.Regular)
         If Checkページ印刷.Checked Then
-            ' btg is the running page counter. For bpj 31 or 32 it jumps to the bth value only
-            ' when that is larger, so numbers never run backwards: btg=3 and bth(30)=7 prints 8.
-            If bpj = 31 And Check平面図.Checked = True And bth(1) > 0 And bth(1) > btg Then
-                btv = ma.ml.nsy() & bth(1)
-                btg = bth(1)
-            ElseIf bpj = 32 And Check金物一覧表.Checked = True And Check平面図金物.Checked = True And bth(30) + 1 > 0 And bth(30) + 1 > btg Then
-                btv = ma.ml.nsy() & bth(30) + 1
-                btg = bth(30) + 1
-            ElseIf bpj = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked = True And bth(30) + 1 > 0 And bth(30) + 1 > btg Then
-                btv = ma.ml.nsy() & bth(30) + 1
-                btg = bth(30) + 1
+            ' RunningPageNo is the running page counter. For bpj 31 or 32 it jumps to the SectionStartPage value only
+            ' when that is larger, so numbers never run backwards: RunningPageNo=3 and SectionStartPage(30)=7 prints 8.
+            If bpj = 31 And Check平面図.Checked = True And SectionStartPage(1) > 0 And SectionStartPage(1) > RunningPageNo Then
+                btv = ma.ml.nsy() & SectionStartPage(1)
+                RunningPageNo = SectionStartPage(1)
+            ElseIf bpj = 32 And Check金物一覧表.Checked = True And Check平面図金物.Checked = True And SectionStartPage(30) + 1 > 0 And SectionStartPage(30) + 1 > RunningPageNo Then
+                btv = ma.ml.nsy() & SectionStartPage(30) + 1
+                RunningPageNo = SectionStartPage(30) + 1
+            ElseIf bpj = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked = True And SectionStartPage(30) + 1 > 0 And SectionStartPage(30) + 1 > RunningPageNo Then
+                btv = ma.ml.nsy() & SectionStartPage(30) + 1
+                RunningPageNo = SectionStartPage(30) + 1
             ElseIf Check表紙.Checked = True Then
-                btv = ma.ml.nsy() & btg
+                btv = ma.ml.nsy() & RunningPageNo
             ElseIf Fix(Val(Text印刷開始番号.Text)) <= 0 Then
-                btv = ma.ml.nsy() & btg
+                btv = ma.ml.nsy() & RunningPageNo
             Else
                 ' A start number offsets the counter, but only without a cover page. Start 5 with
-                ' btg=1 prints 5, and zero, empty or non-numeric input prints btg as is.
-                btv = ma.ml.nsy() & btg + Fix(Val(Text印刷開始番号.Text)) - 1
+                ' RunningPageNo=1 prints 5, and zero, empty or non-numeric input prints RunningPageNo as is.
+                btv = ma.ml.nsy() & RunningPageNo + Fix(Val(Text印刷開始番号.Text)) - 1
             End If
             ' The counter moves on after the number is built, so the next page gets the next
             ' value.
-            btg = btg + 1
+            RunningPageNo = RunningPageNo + 1
             If (Check頁印刷中央下.Checked = True) Then
                 btv = btv & ma.ml.nsz()
                 textSize = pageGraphics.MeasureString(btv, drawFont, 1000, strFormat)
-                ' Any bto other than 1, including 1.4, takes the wider positions here.
-                If bto = 1 Then
+                ' Any YousiBairitu other than 1, including 1.4, takes the wider positions here.
+                If YousiBairitu = 1 Then
                     x = ma.mh.PLeft + 90 - textSize.Width / 2
                 Else
                     x = ma.mh.PLeft + 180 - textSize.Width / 2
@@ -202,7 +202,7 @@ Partial Public Class insatu
                 y = ma.mh.PTop + 275 - textSize.Height
             Else
                 textSize = pageGraphics.MeasureString(btv, drawFont, 1000, strFormat)
-                If bto = 1 Then
+                If YousiBairitu = 1 Then
                     x = ma.mh.PLeft + 175 - textSize.Width
                 Else
                     x = ma.mh.PLeft + 385 - textSize.Width

@@ -1,7 +1,7 @@
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 
-    Private Sub bun(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub insatu_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim txt材料表内容(103) As String
         Dim txt伏図内容(103) As String
         Dim txt壁量充足率(102) As String
@@ -27,7 +27,7 @@ Partial Public Class insatu
 
         ' Timer2 in the main window is stopped while this form is open; nothing in this method
         ' starts it again.
-        btt = 1 : btr = False
+        性能室名表示Flg = 1 : btr = False
         maincad.Timer2.Enabled = False
 
         System.Windows.Forms.Cursor.Current = Cursors.Arrow
@@ -39,14 +39,14 @@ Partial Public Class insatu
         Label7.Text = ml.get_syuturyoku()
 
         bqd = False
-        bqe = True
+        全頁印刷Flg = True
         bqf = False
 
         bst = False        '伏図2頁目の通し柱 
         bsu = False        '伏図2頁目の2階の通し柱
         bri = False        '立面図印刷済フラグ。１頁目印刷か２頁目印刷のとき
         brf = False        '立面図重複を防ぐフラグ 
-        btg = 1            'プレビューの件数
+        RunningPageNo = 1            'プレビューの件数
         btr = False 'プレビュー最終件数保存可否
 
         bpq = False  '材料表印刷される時、プレビュー中に伏図設定に切り替わらないようにする為 false'
@@ -66,15 +66,15 @@ Partial Public Class insatu
         End If
 
         'マージン縮小印刷
-        brk = Val(KankyoSettei(402))
-        If brk = 1 Then
+        縮小印刷Flg = Val(KankyoSettei(402))
+        If 縮小印刷Flg = 1 Then
             Check縮小印刷.Checked = True
         Else
             Check縮小印刷.Checked = False
         End If
         '床倍率
-        brl = Val(KankyoSettei(403))
-        If brl = 1 Then
+        床倍率印刷Flg = Val(KankyoSettei(403))
+        If 床倍率印刷Flg = 1 Then
             Check床倍率印刷.Checked = True
         Else
             Check床倍率印刷.Checked = False
@@ -101,20 +101,20 @@ Partial Public Class insatu
             Check床倍率印刷.BackColor = Color.White
         End If
         '筋かい表示　青
-        brm = Val(KankyoSettei(404))
-        If brm = 1 Then
+        筋かい表示Flg = Val(KankyoSettei(404))
+        If 筋かい表示Flg = 1 Then
             Check筋かい表示.Checked = True
         Else
             Check筋かい表示.Checked = False
         End If
         'ＤＦ表示　原点のＤＦ表示
-        btj = Val(KankyoSettei(407))
+        原点表示位置 = Val(KankyoSettei(407))
         ' A value outside 0 to 4 checks none of these buttons and leaves the designer state.
-        If btj = 0 Then Radio原点ＤＦ.Checked = True
-        If btj = 1 Then Radio原点左下.Checked = True
-        If btj = 2 Then Radio原点左上.Checked = True
-        If btj = 3 Then Radio原点右上.Checked = True
-        If btj = 4 Then Radio原点右下.Checked = True
+        If 原点表示位置 = 0 Then Radio原点ＤＦ.Checked = True
+        If 原点表示位置 = 1 Then Radio原点左下.Checked = True
+        If 原点表示位置 = 2 Then Radio原点左上.Checked = True
+        If 原点表示位置 = 3 Then Radio原点右上.Checked = True
+        If 原点表示位置 = 4 Then Radio原点右下.Checked = True
         '軸組柱負担面積図の分担
         If KankyoSettei(415) = ml.get_ichibu() Then
             Radio柱負担一部.Checked = True
@@ -128,8 +128,8 @@ Partial Public Class insatu
             Check柱小径数式有.Checked = False
         End If
         '隅角部　表示
-        bpy = Val(KankyoSettei(405))
-        If bpy = 1 Then
+        隅角部表示Flg = Val(KankyoSettei(405))
+        If 隅角部表示Flg = 1 Then
             Check隅角部.Checked = True
 
         Else
@@ -138,8 +138,8 @@ Partial Public Class insatu
         End If
 
         '壁直下率表示
-        bpz = Val(KankyoSettei(406))
-        If bpz = 1 Then
+        壁直下率表示Flg = Val(KankyoSettei(406))
+        If 壁直下率表示Flg = 1 Then
             Check壁直下率.Checked = True
 
         Else
@@ -163,8 +163,8 @@ Partial Public Class insatu
 
 
         '金物数量表示
-        btq = Val(KankyoSettei(409))
-        If btq = 1 Then
+        金物数量表示Flg = Val(KankyoSettei(409))
+        If 金物数量表示Flg = 1 Then
             Check金物数量.Checked = True
         Else
             Check金物数量.Checked = False
@@ -625,7 +625,7 @@ muy:
 
 
             GroupBox2.Enabled = False
-            buk = False
+            GroupBox2有効Flg = False
             Buttonプレビュー床.Enabled = False
 
             Check床倍率印刷.Visible = False
@@ -757,11 +757,11 @@ muy:
 seinoNasi:
         For cc = 1 To LineCount '軸組準耐力壁
             If CadData(cc, 0) = 41 Then
-                bul = True
+                準耐力壁有Flg = True
                 GoTo junn
             End If
         Next
-        bul = False
+        準耐力壁有Flg = False
         Check準耐力壁等仕様.Enabled = False
         Check準耐力壁等仕様.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 
@@ -849,7 +849,7 @@ LX:
             GoTo msh
 
 LY:
-            tbd()
+            CalcSetugoKekkaAllLines()
         End If
 
 msh:
@@ -968,7 +968,7 @@ msh:
         End If
 
         For cc = 0 To 30
-            bth(cc) = 0
+            SectionStartPage(cc) = 0
         Next cc
 
 

@@ -24,10 +24,10 @@ Partial Public Class insatu
 
         Dim sf As StringFormat = New StringFormat()
 
-        ' The 9-point font above is replaced here. At bto 1.4 the size becomes Fix(800 / 1.4) =
+        ' The 9-point font above is replaced here. At YousiBairitu 1.4 the size becomes Fix(800 / 1.4) =
         ' 571.
         j3 = 800
-        If bto = 1.4 Then j3 = Fix(j3 / 1.4)
+        If YousiBairitu = 1.4 Then j3 = Fix(j3 / 1.4)
         If ma.mh.InsatuFont = ma.ml.Ό Then
             F1 = New Font(ma.ml.kty, j3, FontStyle.Regular)
         Else
@@ -41,9 +41,9 @@ Partial Public Class insatu
             b6 = New SolidBrush(Drawing.Color.Black)
         End If
 
-        ' At bto 1.4 the marker shrinks by about the same factor: radius 70 instead of 100, cross
+        ' At YousiBairitu 1.4 the marker shrinks by about the same factor: radius 70 instead of 100, cross
         ' arms 140 instead of 200, pen 20 instead of 30.
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             P6.Width = 20
             XY6(1) = Int(ma.mh.JusinX(bpn))
             XY6(2) = Int(ma.mh.JusinY(bpn))
@@ -81,7 +81,7 @@ Partial Public Class insatu
             P6 = New Pen(Brushes.Black)
             b6 = New SolidBrush(Drawing.Color.Black)
         End If
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             P6.Width = 20
             XY6(1) = Int(ma.mh.GosinX(bpn))
             XY6(2) = Int(ma.mh.GosinY(bpn))
@@ -127,7 +127,7 @@ Partial Public Class insatu
         If jisyakubetu2 = 0 Then Exit Sub
 
         j3 = 800
-        If bto = 1.4 Then j3 = Fix(j3 / 1.4)
+        If YousiBairitu = 1.4 Then j3 = Fix(j3 / 1.4)
         If ma.mh.InsatuFont = ma.ml.Ό Then
             F1 = New Font(ma.ml.kty, j3, FontStyle.Regular)
         Else
@@ -233,7 +233,7 @@ Partial Public Class insatu
         Dim sf As StringFormat = New StringFormat()
 
         j3 = 800
-        If bto = 1.4 Then j3 = Fix(j3 / 1.4)
+        If YousiBairitu = 1.4 Then j3 = Fix(j3 / 1.4)
         If ma.mh.InsatuFont = ma.ml.Ό Then
             F1 = New Font(ma.ml.kty, j3, FontStyle.Regular)
         Else

@@ -4,8 +4,8 @@ Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Draws the legend block for floor bpn. Placement depends on bto, bpu and DanperUMUchk, and
-    ''' which rows appear depends on bpy, brm, bpz and Radio軸組工法. Each row position comes from the
+    ''' Draws the legend block for floor bpn. Placement depends on YousiBairitu, PrintableOffsetX and DanperUMUchk, and
+    ''' which rows appear depends on 隅角部表示Flg, 筋かい表示Flg, 壁直下率表示Flg and Radio軸組工法. Each row position comes from the
     ''' previous one through bqx, so the blocks must be drawn in this order.
     ''' </summary>
     Private Sub 図要素描画13(ByVal g As System.Drawing.Graphics)
@@ -124,21 +124,21 @@ Partial Public Class insatu
 
         linePen.Width = 0.2
 
-        ' A bpu up to 5 shifts the block left by bpu millimetres (bpu 3 gives colX 57), and larger
-        ' values clamp at 55. ratioX is 5 - bpu, for example 2 for bpu 3, and carries the same
-        ' shift to the ratio table. Outside bto = 1, ratioX stays 0.
-        If bto = 1 Then
+        ' A PrintableOffsetX up to 5 shifts the block left by PrintableOffsetX millimetres (PrintableOffsetX 3 gives colX 57), and larger
+        ' values clamp at 55. ratioX is 5 - PrintableOffsetX, for example 2 for PrintableOffsetX 3, and carries the same
+        ' shift to the ratio table. Outside YousiBairitu = 1, ratioX stays 0.
+        If YousiBairitu = 1 Then
             If mh.DanperUMUchk = False Then
-                If bpu <= 5 Then
-                    colX = 60 - bpu
+                If PrintableOffsetX <= 5 Then
+                    colX = 60 - PrintableOffsetX
                 Else
                     colX = 55
                 End If
                 rowY = mh.PTop + 195
                 ratioX = colX - 55
             Else
-                If bpu <= 5 Then
-                    colX = 22 - bpu
+                If PrintableOffsetX <= 5 Then
+                    colX = 22 - PrintableOffsetX
                 Else
                     colX = 17
                 End If
@@ -146,22 +146,22 @@ Partial Public Class insatu
                 ratioX = colX - 17
             End If
         Else
-            If bpu <= 5 Then
-                colX = 305 - bpu
+            If PrintableOffsetX <= 5 Then
+                colX = 305 - PrintableOffsetX
             Else
                 colX = 300
             End If
             rowY = mh.PTop + 30
         End If
         ' Grid rows are 6 mm tall, and the line count is the number of text rows drawn below plus
-        ' one. There are three fixed rows, plus floor-below rows when bpn > 1 and bpz = 1 (one
-        ' row, or two in the branches where Radio軸組工法 is checked and brm = 1), two corner rows
-        ' when bpy = 1, and two symbol rows when Radio軸組工法 is checked and brm = 1. Adding or
+        ' one. There are three fixed rows, plus floor-below rows when bpn > 1 and 壁直下率表示Flg = 1 (one
+        ' row, or two in the branches where Radio軸組工法 is checked and 筋かい表示Flg = 1), two corner rows
+        ' when 隅角部表示Flg = 1, and two symbol rows when Radio軸組工法 is checked and 筋かい表示Flg = 1. Adding or
         ' removing a row below means changing the loop bound and the vertical line lengths in
         ' every branch.
-        If bpy = 1 Then
-            If maincad.Radio軸組工法.Checked = True And brm = 1 Then
-                If bpn > 1 And bpz = 1 Then
+        If 隅角部表示Flg = 1 Then
+            If maincad.Radio軸組工法.Checked = True And 筋かい表示Flg = 1 Then
+                If bpn > 1 And 壁直下率表示Flg = 1 Then
                     For i = 0 To 9
                         g.DrawLine(linePen, colX, rowY + i * 6, colX + 90, rowY + i * 6)
                     Next i
@@ -181,7 +181,7 @@ Partial Public Class insatu
                     g.DrawLine(linePen, colX + 90, rowY, colX + 90, rowY + 42)
                 End If
             Else
-                If bpn > 1 And bpz = 1 Then
+                If bpn > 1 And 壁直下率表示Flg = 1 Then
                     For i = 0 To 6
                         g.DrawLine(linePen, colX, rowY + i * 6, colX + 90, rowY + i * 6)
                     Next i
@@ -199,8 +199,8 @@ Partial Public Class insatu
                     g.DrawLine(linePen, colX + 90, rowY, colX + 90, rowY + 30)
                 End If
             End If
-        ElseIf maincad.Radio軸組工法.Checked = True And brm = 1 Then
-            If bpn > 1 And bpz = 1 Then
+        ElseIf maincad.Radio軸組工法.Checked = True And 筋かい表示Flg = 1 Then
+            If bpn > 1 And 壁直下率表示Flg = 1 Then
                 For i = 0 To 7
                     g.DrawLine(linePen, colX, rowY + i * 6, colX + 90, rowY + i * 6)
                 Next i
@@ -218,7 +218,7 @@ Partial Public Class insatu
                 g.DrawLine(linePen, colX + 90, rowY, colX + 90, rowY + 30)
             End If
         Else
-            If bpn > 1 And bpz = 1 Then
+            If bpn > 1 And 壁直下率表示Flg = 1 Then
                 For i = 0 To 4
                     g.DrawLine(linePen, colX, rowY + i * 6, colX + 90, rowY + i * 6)
                 Next i
@@ -239,7 +239,7 @@ Partial Public Class insatu
         ' bqx is the running row centre: 3 mm below the grid top, then 6 mm per row, so ty = bqx -
         ' height / 2 centres each text vertically in its row.
         bqx = rowY + 3
-        If btj = 0 Then
+        If 原点表示位置 = 0 Then
             btv = ml.kfw
         Else
             btv = ml.ttr
@@ -249,7 +249,7 @@ Partial Public Class insatu
         ty = bqx - sz.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, tx, ty)
 
-        If btj = 0 Then
+        If 原点表示位置 = 0 Then
             btv = ml.kfx
         Else
             btv = ml.ΠШ
@@ -266,22 +266,22 @@ Partial Public Class insatu
         ty = bqx - sz.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, tx, ty)
 
-        ' For btj 0 the coordinate prints as stored. For btj 1 to 4 it prints relative to
-        ' MaxWidthX1 (btj 1, 2) or MaxWidthX2 (btj 3, 4) as -(max - value); for example, max 12.0
-        ' and value 4.5 give -7.5. A btj outside 0 to 4 leaves btv holding the row label.
-        If btj = 0 Then
+        ' For 原点表示位置 0 the coordinate prints as stored. For 原点表示位置 1 to 4 it prints relative to
+        ' MaxWidthX1 (原点表示位置 1, 2) or MaxWidthX2 (原点表示位置 3, 4) as -(max - value); for example, max 12.0
+        ' and value 4.5 give -7.5. A 原点表示位置 outside 0 to 4 leaves btv holding the row label.
+        If 原点表示位置 = 0 Then
             btv = Format(mh.JusinX(bpn), ml.mjk)
         End If
-        If btj = 1 Then
+        If 原点表示位置 = 1 Then
             btv = Format(-(mh.MaxWidthX1(bpn) - mh.JusinX(bpn)), ml.mjk)
         End If
-        If btj = 2 Then
+        If 原点表示位置 = 2 Then
             btv = Format(-(mh.MaxWidthX1(bpn) - mh.JusinX(bpn)), ml.mjk)
         End If
-        If btj = 3 Then
+        If 原点表示位置 = 3 Then
             btv = Format(-(mh.MaxWidthX2(bpn) - mh.JusinX(bpn)), ml.mjk)
         End If
-        If btj = 4 Then
+        If 原点表示位置 = 4 Then
             btv = Format(-(mh.MaxWidthX2(bpn) - mh.JusinX(bpn)), ml.mjk)
         End If
         ' Space throws on a negative count, so the text must be at most 10 characters. The right
@@ -291,21 +291,21 @@ Partial Public Class insatu
         tx = colX + 51 - sz.Width
         ty = bqx - sz.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, tx, ty)
-        ' The Y pairing differs from X: btj 1 and 4 use MaxWidthY1, and btj 2 and 3 use
+        ' The Y pairing differs from X: 原点表示位置 1 and 4 use MaxWidthY1, and 原点表示位置 2 and 3 use
         ' MaxWidthY2.
-        If btj = 0 Then
+        If 原点表示位置 = 0 Then
             btv = Format(mh.JusinY(bpn), ml.mjk)
         End If
-        If btj = 1 Then
+        If 原点表示位置 = 1 Then
             btv = Format(-(mh.MaxWidthY1(bpn) - mh.JusinY(bpn)), ml.mjk)
         End If
-        If btj = 2 Then
+        If 原点表示位置 = 2 Then
             btv = Format(-(mh.MaxWidthY2(bpn) - mh.JusinY(bpn)), ml.mjk)
         End If
-        If btj = 3 Then
+        If 原点表示位置 = 3 Then
             btv = Format(-(mh.MaxWidthY2(bpn) - mh.JusinY(bpn)), ml.mjk)
         End If
-        If btj = 4 Then
+        If 原点表示位置 = 4 Then
             btv = Format(-(mh.MaxWidthY1(bpn) - mh.JusinY(bpn)), ml.mjk)
         End If
         btv = Space(10 - Len(btv)) & btv
@@ -321,20 +321,20 @@ Partial Public Class insatu
         ty = bqx - sz.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, tx, ty)
 
-        ' Same btj mapping as the JusinX row above; keep the two in step.
-        If btj = 0 Then
+        ' Same 原点表示位置 mapping as the JusinX row above; keep the two in step.
+        If 原点表示位置 = 0 Then
             btv = Format(mh.GosinX(bpn), ml.mjk)
         End If
-        If btj = 1 Then
+        If 原点表示位置 = 1 Then
             btv = Format(-(mh.MaxWidthX1(bpn) - mh.GosinX(bpn)), ml.mjk)
         End If
-        If btj = 2 Then
+        If 原点表示位置 = 2 Then
             btv = Format(-(mh.MaxWidthX1(bpn) - mh.GosinX(bpn)), ml.mjk)
         End If
-        If btj = 3 Then
+        If 原点表示位置 = 3 Then
             btv = Format(-(mh.MaxWidthX2(bpn) - mh.GosinX(bpn)), ml.mjk)
         End If
-        If btj = 4 Then
+        If 原点表示位置 = 4 Then
             btv = Format(-(mh.MaxWidthX2(bpn) - mh.GosinX(bpn)), ml.mjk)
         End If
         btv = Space(10 - Len(btv)) & btv
@@ -342,20 +342,20 @@ Partial Public Class insatu
         tx = colX + 51 - sz.Width
         ty = bqx - sz.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, tx, ty)
-        ' Same btj mapping as the JusinY row above; keep the two in step.
-        If btj = 0 Then
+        ' Same 原点表示位置 mapping as the JusinY row above; keep the two in step.
+        If 原点表示位置 = 0 Then
             btv = Format(mh.GosinY(bpn), ml.mjk)
         End If
-        If btj = 1 Then
+        If 原点表示位置 = 1 Then
             btv = Format(-(mh.MaxWidthY1(bpn) - mh.GosinY(bpn)), ml.mjk)
         End If
-        If btj = 2 Then
+        If 原点表示位置 = 2 Then
             btv = Format(-(mh.MaxWidthY2(bpn) - mh.GosinY(bpn)), ml.mjk)
         End If
-        If btj = 3 Then
+        If 原点表示位置 = 3 Then
             btv = Format(-(mh.MaxWidthY2(bpn) - mh.GosinY(bpn)), ml.mjk)
         End If
-        If btj = 4 Then
+        If 原点表示位置 = 4 Then
             btv = Format(-(mh.MaxWidthY1(bpn) - mh.GosinY(bpn)), ml.mjk)
         End If
         btv = Space(10 - Len(btv)) & btv
@@ -363,7 +363,7 @@ Partial Public Class insatu
         tx = colX + 80 - sz.Width
         ty = bqx - sz.Height / 2
         g.DrawString(btv, fnt, Brushes.Black, tx, ty)
-        If bpn > 1 And bpz = 1 Then
+        If bpn > 1 And 壁直下率表示Flg = 1 Then
             bqx = bqx + 6
             btv = ml.mnu
             sz = g.MeasureString(btv, fnt, 1000, sf)
@@ -383,7 +383,7 @@ Partial Public Class insatu
             tx = colX + 80 - sz.Width
             ty = bqx - sz.Height / 2
             g.DrawString(btv, fnt, Brushes.Black, tx, ty)
-            If maincad.Radio軸組工法.Checked = True And brm = 1 Then
+            If maincad.Radio軸組工法.Checked = True And 筋かい表示Flg = 1 Then
                 bqx = bqx + 6
                 btv = ml.mnk
                 sz = g.MeasureString(btv, fnt, 1000, sf)
@@ -401,7 +401,7 @@ Partial Public Class insatu
         End If
 
 
-        If bpy = 1 Then
+        If 隅角部表示Flg = 1 Then
             bqx = bqx + 6
             btv = ml.ΠЫ
             sz = g.MeasureString(btv, fnt, 1000, sf)
@@ -428,7 +428,7 @@ Partial Public Class insatu
             g.DrawString(btv, fnt, Brushes.Black, tx, ty)
         End If
 
-        If maincad.Radio軸組工法.Checked = True And brm = 1 Then
+        If maincad.Radio軸組工法.Checked = True And 筋かい表示Flg = 1 Then
             bqx = bqx + 6
             ' The symbol pen is recreated for each row: red for colour printing, black otherwise.
             linePen.Dispose()
@@ -471,9 +471,9 @@ Partial Public Class insatu
         ' nothing.
         If mh.DanperUMUchk = False Then
         Else
-            If bto = 1 Then
-                If bpu <= 5 Then
-                    colX = 117 - bpu
+            If YousiBairitu = 1 Then
+                If PrintableOffsetX <= 5 Then
+                    colX = 117 - PrintableOffsetX
                 Else
                     colX = 112
                 End If
@@ -481,8 +481,8 @@ Partial Public Class insatu
             Else
                 ' Same column as the legend grid, but starting at PTop + 90, which is 6 mm under
                 ' the tallest grid (54 mm from PTop + 30).
-                If bpu <= 5 Then
-                    colX = 305 - bpu
+                If PrintableOffsetX <= 5 Then
+                    colX = 305 - PrintableOffsetX
                 Else
                     colX = 300
                 End If
@@ -512,7 +512,7 @@ Partial Public Class insatu
             linePen = New System.Drawing.Pen _
               (Brushes.Black)
             linePen.Width = 0.1
-            ' bqy keeps the table top for the outer verticals. bqz, set below, keeps the top of
+            ' bqy keeps the table top for the outer verticals. ColumnLineTopY, set below, keeps the top of
             ' the part split into columns, because the title and name rows span the full 70 mm.
             bqx = rowY
             bqy = bqx
@@ -535,7 +535,7 @@ Partial Public Class insatu
             ty = bqx - sz.Height / 2
             g.DrawString(btv, fnt, Brushes.Black, tx, ty)
             bqx = bqx + 3
-            bqz = bqx
+            ColumnLineTopY = bqx
             g.DrawLine(linePen, colX, bqx, colX + 70, bqx)
             bqx = bqx + 3
             btv = ml.Πа
@@ -655,8 +655,8 @@ Partial Public Class insatu
             g.DrawLine(linePen, colX, bqx, colX + 70, bqx)
             g.DrawLine(linePen, colX, bqy, colX, bqx)
             g.DrawLine(linePen, colX + 70, bqy, colX + 70, bqx)
-            g.DrawLine(linePen, colX + 30, bqz, colX + 30, bqx)
-            g.DrawLine(linePen, colX + 50, bqz, colX + 50, bqx)
+            g.DrawLine(linePen, colX + 30, ColumnLineTopY, colX + 30, bqx)
+            g.DrawLine(linePen, colX + 50, ColumnLineTopY, colX + 50, bqx)
             ' The note under the table prints only when the range form was used. It is
             ' right-aligned to the table edge and raised 2 mm.
             If mh.DanperBairitu1 - mh.DanperBairitu > 0 Then

@@ -2,7 +2,7 @@ Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Draws the header of one report page in millimetres, and advances the page counter btg
+    ''' Draws the header of one report page in millimetres, and advances the page counter RunningPageNo
     ''' whenever a page number is printed.
     ''' </summary>
     Private Sub 金物平面図見出し描画(ByVal g As System.Drawing.Graphics)
@@ -19,15 +19,15 @@ Partial Public Class insatu
         Dim x As Single, y As Single
         Dim fmt As New System.Drawing.StringFormat
         g.PageUnit = GraphicsUnit.Millimeter
-        ' Margins shrink by 1 mm per unit up to 5, then stay fixed. bpu=3 gives 17 mm, and bpu=6
-        ' gives 15, the same as bpu=5, so the step has no jump.
-        If bpu <= 5 Then
-            mh.PLeft = 20 - bpu
+        ' Margins shrink by 1 mm per unit up to 5, then stay fixed. PrintableOffsetX=3 gives 17 mm, and PrintableOffsetX=6
+        ' gives 15, the same as PrintableOffsetX=5, so the step has no jump.
+        If PrintableOffsetX <= 5 Then
+            mh.PLeft = 20 - PrintableOffsetX
         Else
             mh.PLeft = 15
         End If
-        If bpv <= 5 Then
-            mh.PTop = 16 - bpv
+        If PrintableOffsetY <= 5 Then
+            mh.PTop = 16 - PrintableOffsetY
         Else
             mh.PTop = 11
         End If
@@ -63,9 +63,9 @@ Partial Public Class insatu
         fontSize = 8.0#
         fnt = New Font(mh.InsatuFont, fontSize, FontStyle.Regular)
         x = mh.PLeft
-        ' With bto at 1.4 the header lines start 5 mm above PTop and sit 3 mm apart. Otherwise
+        ' With YousiBairitu at 1.4 the header lines start 5 mm above PTop and sit 3 mm apart. Otherwise
         ' they start 10 mm above.
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             y = mh.PTop - 5
         Else
             y = mh.PTop - 10
@@ -74,7 +74,7 @@ Partial Public Class insatu
 
         btv = mh.Komoku(0)
         x = mh.PLeft
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             y = mh.PTop - 2
         Else
             y = mh.PTop - 7
@@ -85,7 +85,7 @@ Partial Public Class insatu
             If mh.Komoku(7) <> "" Then
                 btv = ml.sne() & mh.Komoku(7)
                 x = mh.PLeft
-                If bto = 1.4 Then
+                If YousiBairitu = 1.4 Then
                     y = mh.PTop + 1
                 Else
                     y = mh.PTop - 4
@@ -98,13 +98,13 @@ Partial Public Class insatu
                 ' When Komoku(7) is empty, Komoku(4) moves up into its slot so no blank line is
                 ' left.
                 If mh.Komoku(7) <> "" Then
-                    If bto = 1.4 Then
+                    If YousiBairitu = 1.4 Then
                         y = mh.PTop + 4
                     Else
                         y = mh.PTop - 1
                     End If
                 Else
-                    If bto = 1.4 Then
+                    If YousiBairitu = 1.4 Then
                         y = mh.PTop + 1
                     Else
                         y = mh.PTop - 4
@@ -118,7 +118,7 @@ Partial Public Class insatu
     ' メインキャプション
 
         fnt.Dispose()
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             fontSize = 72.0#
             fnt = New System.Drawing.Font(ml.Ό(), fontSize, FontStyle.Bold)
             btw = ml.sng()
@@ -179,35 +179,35 @@ Partial Public Class insatu
         fnt = New System.Drawing.Font(mh.InsatuFont, fontSize, FontStyle.Regular)
 
         If Checkページ印刷.Checked = True Then
-            ' On the plan page the number jumps to bth(1), but only forward. If btg=4 and
-            ' bth(1)=7, the page prints 7 and btg becomes 8.
-            If (bpj = 31 And Check平面図.Checked = True) And bth(1) > 0 And bth(1) > btg Then
-                btv = ml.nsy() & bth(1)
-                btg = bth(1)
-            ElseIf (bpj = 32 And Check金物一覧表.Checked = True And Check平面図金物.Checked = True) And (bth(30) + 1) > 0 And (bth(30) + 1) > btg Then
-                btv = ml.nsy() & (bth(30) + 1)
-                btg = bth(30) + 1
-            ElseIf (bpj = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked = True) And (bth(30) + 1) > 0 And (bth(30) + 1) > btg Then
-                btv = ml.nsy() & (bth(30) + 1)
-                btg = bth(30) + 1
+            ' On the plan page the number jumps to SectionStartPage(1), but only forward. If RunningPageNo=4 and
+            ' SectionStartPage(1)=7, the page prints 7 and RunningPageNo becomes 8.
+            If (bpj = 31 And Check平面図.Checked = True) And SectionStartPage(1) > 0 And SectionStartPage(1) > RunningPageNo Then
+                btv = ml.nsy() & SectionStartPage(1)
+                RunningPageNo = SectionStartPage(1)
+            ElseIf (bpj = 32 And Check金物一覧表.Checked = True And Check平面図金物.Checked = True) And (SectionStartPage(30) + 1) > 0 And (SectionStartPage(30) + 1) > RunningPageNo Then
+                btv = ml.nsy() & (SectionStartPage(30) + 1)
+                RunningPageNo = SectionStartPage(30) + 1
+            ElseIf (bpj = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked = True) And (SectionStartPage(30) + 1) > 0 And (SectionStartPage(30) + 1) > RunningPageNo Then
+                btv = ml.nsy() & (SectionStartPage(30) + 1)
+                RunningPageNo = SectionStartPage(30) + 1
             ElseIf Check表紙.Checked = True Then
-                btv = ml.nsy() & btg   '表紙
+                btv = ml.nsy() & RunningPageNo   '表紙
             ElseIf Fix(Val(Text印刷開始番号.Text)) <= 0 Then
-                btv = ml.nsy() & btg
+                btv = ml.nsy() & RunningPageNo
             Else
-                ' The arithmetic runs before the concatenation. With btg=2 and a start of 5, the
+                ' The arithmetic runs before the concatenation. With RunningPageNo=2 and a start of 5, the
                 ' page prints 6.
-                btv = ml.nsy() & btg + Fix(Val(Text印刷開始番号.Text)) - 1
+                btv = ml.nsy() & RunningPageNo + Fix(Val(Text印刷開始番号.Text)) - 1
             End If
             ' The counter advances after every printed number, including one that jumped.
-            btg = btg + 1
+            RunningPageNo = RunningPageNo + 1
 
             If Check頁印刷中央下.Checked = True Then
                 btv = btv & ml.nsz()
                 textSize = g.MeasureString(btv, fnt, 1000, fmt)
-                ' Only a bto of exactly 1 uses the narrow positions. Any other value, 1.4
+                ' Only a YousiBairitu of exactly 1 uses the narrow positions. Any other value, 1.4
                 ' included, uses the wide ones.
-                If bto = 1 Then
+                If YousiBairitu = 1 Then
                     x = mh.PLeft + 90 - textSize.Width / 2
                     y = mh.PTop + 275 - textSize.Height
                 Else
@@ -216,7 +216,7 @@ Partial Public Class insatu
                 End If
             Else
                 textSize = g.MeasureString(btv, fnt, 1000, fmt)
-                If bto = 1 Then
+                If YousiBairitu = 1 Then
                     ' The number is right-aligned, so its right edge ends 175 mm from the left
                     ' margin.
                     x = mh.PLeft + 175 - textSize.Width

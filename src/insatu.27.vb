@@ -23,16 +23,16 @@ Partial Public Class insatu
         ' All coordinates and offsets below are in millimetres.
         g.PageUnit = GraphicsUnit.Millimeter
 
-        ' The left margin shrinks by bpu up to 5 mm and never falls below 15; bpu 3 gives 17.
-        If (bpu <= 5) Then
-            ma.mh.PLeft = 20 - bpu
+        ' The left margin shrinks by PrintableOffsetX up to 5 mm and never falls below 15; PrintableOffsetX 3 gives 17.
+        If (PrintableOffsetX <= 5) Then
+            ma.mh.PLeft = 20 - PrintableOffsetX
         Else
             ma.mh.PLeft = 15
         End If
 
-        ' Same rule for the top margin with a floor of 11; bpv 2 gives 14.
-        If (bpv <= 5) Then
-            ma.mh.PTop = 16 - bpv
+        ' Same rule for the top margin with a floor of 11; PrintableOffsetY 2 gives 14.
+        If (PrintableOffsetY <= 5) Then
+            ma.mh.PTop = 16 - PrintableOffsetY
         Else
             ma.mh.PTop = 11
         End If
@@ -79,7 +79,7 @@ Partial Public Class insatu
         MyFont = New Font(ma.mh.InsatuFont, MyFontSize, FontStyle.Regular)
 
         PointX = ma.mh.PLeft
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             PointY = ma.mh.PTop - 5
         Else
             PointY = ma.mh.PTop - 10
@@ -89,7 +89,7 @@ Partial Public Class insatu
         '工事名左上（全て）
         btv = ma.mh.Komoku(0)
         PointX = ma.mh.PLeft
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             PointY = ma.mh.PTop - 2
         Else
             PointY = ma.mh.PTop - 7
@@ -100,7 +100,7 @@ Partial Public Class insatu
             If ma.mh.Komoku(7) <> "" Then
                 btv = ma.ml.sne() & ma.mh.Komoku(7)
                 PointX = ma.mh.PLeft
-                If bto = 1.4 Then
+                If YousiBairitu = 1.4 Then
                     PointY = ma.mh.PTop + 1
                 Else
                     PointY = ma.mh.PTop - 4
@@ -112,13 +112,13 @@ Partial Public Class insatu
                 btv = ma.ml.snf() & ma.mh.Komoku(4)
                 ' Without Komoku(7) this line moves up into its slot, leaving no gap.
                 If ma.mh.Komoku(7) <> "" Then
-                    If bto = 1.4 Then
+                    If YousiBairitu = 1.4 Then
                         PointY = ma.mh.PTop + 4
                     Else
                         PointY = ma.mh.PTop - 1
                     End If
                 Else
-                    If bto = 1.4 Then
+                    If YousiBairitu = 1.4 Then
                         PointY = ma.mh.PTop + 1
                     Else
                         PointY = ma.mh.PTop - 4
@@ -129,7 +129,7 @@ Partial Public Class insatu
             End If
         End If
 
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             MyFont.Dispose()
             MyFontSize = 72
             MyFont = New Font(ma.ml.Ό(), MyFontSize, FontStyle.Bold)
@@ -198,48 +198,48 @@ Partial Public Class insatu
         MyFont = New Font(ma.mh.InsatuFont, MyFontSize, FontStyle.Regular)
 
         If Checkページ印刷.Checked = True Then
-            ' And does not short-circuit and the first test always runs, so bth(1) is read on
-            ' every numbered page and bth(30) whenever that test fails; bth must then hold at
+            ' And does not short-circuit and the first test always runs, so SectionStartPage(1) is read on
+            ' every numbered page and SectionStartPage(30) whenever that test fails; SectionStartPage must then hold at
             ' least 31 entries.
-            If (bpj = 31 And Check平面図.Checked = True And bth(1) > 0 And bth(1) > btg) Then
-                btv = ma.ml.nsy() & bth(1)
-                ' The counter only jumps forward, so a stored page number at or below btg never
+            If (bpj = 31 And Check平面図.Checked = True And SectionStartPage(1) > 0 And SectionStartPage(1) > RunningPageNo) Then
+                btv = ma.ml.nsy() & SectionStartPage(1)
+                ' The counter only jumps forward, so a stored page number at or below RunningPageNo never
                 ' rewinds numbering.
-                btg = bth(1)
-            ElseIf (bpj = 32 And Check金物一覧表.Checked = True And Check平面図金物.Checked = True And bth(30) + 1 > 0 And bth(30) + 1 > btg) Then
-                btv = ma.ml.nsy() & (bth(30) + 1)
-                btg = bth(30) + 1
-            ElseIf (bpj = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked = True And bth(30) + 1 > 0 And bth(30) + 1 > btg) Then
-                btv = ma.ml.nsy() & (bth(30) + 1)
-                btg = bth(30) + 1
+                RunningPageNo = SectionStartPage(1)
+            ElseIf (bpj = 32 And Check金物一覧表.Checked = True And Check平面図金物.Checked = True And SectionStartPage(30) + 1 > 0 And SectionStartPage(30) + 1 > RunningPageNo) Then
+                btv = ma.ml.nsy() & (SectionStartPage(30) + 1)
+                RunningPageNo = SectionStartPage(30) + 1
+            ElseIf (bpj = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked = True And SectionStartPage(30) + 1 > 0 And SectionStartPage(30) + 1 > RunningPageNo) Then
+                btv = ma.ml.nsy() & (SectionStartPage(30) + 1)
+                RunningPageNo = SectionStartPage(30) + 1
             ElseIf Check表紙.Checked = True Then
-                btv = ma.ml.nsy() & btg
+                btv = ma.ml.nsy() & RunningPageNo
             Else
                 ' Val and Fix turn blank or non-numeric text into 0 and truncate fractions, so
-                ' such input prints btg unchanged.
+                ' such input prints RunningPageNo unchanged.
                 If Fix(Val(Text印刷開始番号.Text)) <= 0 Then
                     Select Case bpj
                         Case Else
-                            btv = ma.ml.nsy() & btg
+                            btv = ma.ml.nsy() & RunningPageNo
                     End Select
                 Else
                     Select Case bpj
                         Case Else
-                            ' + binds tighter than &, so the number is summed before joining; btg
+                            ' + binds tighter than &, so the number is summed before joining; RunningPageNo
                             ' 3 with start 10 prints 12.
-                            btv = ma.ml.nsy() & btg + Fix(Val(Text印刷開始番号.Text)) - 1
+                            btv = ma.ml.nsy() & RunningPageNo + Fix(Val(Text印刷開始番号.Text)) - 1
                     End Select
                 End If
             End If
             ' Runs after the label is built, so the next page gets the following number.
-            btg = btg + 1
+            RunningPageNo = RunningPageNo + 1
 
             If Check頁印刷中央下.Checked = True Then
                 btv = btv & ma.ml.nsz()
 
                 ' The label is centred horizontally, and its bottom edge sits at PTop + 275.
                 zz = g.MeasureString(btv, MyFont, 1000, sf)
-                If bto = 1 Then
+                If YousiBairitu = 1 Then
                     PointX = ma.mh.PLeft + 90 - zz.Width / 2
                 Else
                     PointX = ma.mh.PLeft + 180 - zz.Width / 2
@@ -249,7 +249,7 @@ Partial Public Class insatu
             Else
                 ' The label is right-aligned so that its right edge ends at the offset.
                 zz = g.MeasureString(btv, MyFont, 1000, sf)
-                If bto = 1 Then
+                If YousiBairitu = 1 Then
                     PointX = ma.mh.PLeft + 175 - zz.Width
                 Else
                     PointX = ma.mh.PLeft + 385 - zz.Width

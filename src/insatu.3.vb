@@ -313,7 +313,7 @@ Partial Public Class insatu
     ''' <summary>
     ''' Gives control back to the main window and writes the chosen print options into KankyoSettei.
     ''' </summary>
-    Private Sub Form3_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub insatu_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim buff As String = ""
 
         My.Forms.maincad.ファイルToolStripMenuItem.Enabled = True

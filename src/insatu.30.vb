@@ -19,14 +19,14 @@ Partial Public Class insatu
 
         ' A setting of 5 or less pulls the left margin in from 20 mm (3 gives 17). A negative
         ' setting widens it. Anything above 5 gives a fixed 15.
-        If bpu <= 5 Then
-            mh.PLeft = 20 - bpu
+        If PrintableOffsetX <= 5 Then
+            mh.PLeft = 20 - PrintableOffsetX
         Else
             mh.PLeft = 15
         End If
         ' The top margin works the same way from 16 mm (2 gives 14); above 5 it is fixed at 11.
-        If bpv <= 5 Then
-            mh.PTop = 16 - bpv
+        If PrintableOffsetY <= 5 Then
+            mh.PTop = 16 - PrintableOffsetY
         Else
             mh.PTop = 11
         End If
@@ -63,8 +63,8 @@ Partial Public Class insatu
         myFont = New System.Drawing.Font(mh.InsatuFont, sz, System.Drawing.FontStyle.Regular)
 
         xp = mh.PLeft
-        ' When bto is 1.4, the header lines sit 5 mm lower. The lines are spaced 3 mm apart.
-        If bto = 1.4 Then
+        ' When YousiBairitu is 1.4, the header lines sit 5 mm lower. The lines are spaced 3 mm apart.
+        If YousiBairitu = 1.4 Then
             yp = mh.PTop - 5
         Else
             yp = mh.PTop - 10
@@ -75,7 +75,7 @@ Partial Public Class insatu
 
         btv = mh.Komoku(0)
         xp = mh.PLeft
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             yp = mh.PTop - 2
         Else
             yp = mh.PTop - 7
@@ -86,7 +86,7 @@ Partial Public Class insatu
             If mh.Komoku(7) <> "" Then
                 btv = ml.sne() & mh.Komoku(7)
                 xp = mh.PLeft
-                If bto = 1.4 Then
+                If YousiBairitu = 1.4 Then
                     yp = mh.PTop + 1
                 Else
                     yp = mh.PTop - 4
@@ -98,13 +98,13 @@ Partial Public Class insatu
                 btv = ml.snf() & mh.Komoku(4)
                 ' Without a Komoku(7) line, this line moves up into its slot.
                 If mh.Komoku(7) <> "" Then
-                    If bto = 1.4 Then
+                    If YousiBairitu = 1.4 Then
                         yp = mh.PTop + 4
                     Else
                         yp = mh.PTop - 1
                     End If
                 Else
-                    If bto = 1.4 Then
+                    If YousiBairitu = 1.4 Then
                         yp = mh.PTop + 1
                     Else
                         yp = mh.PTop - 4
@@ -116,9 +116,9 @@ Partial Public Class insatu
             End If
         End If
 
-        ' When bto is 1.4, the watermark is centred on x = 205 mm, otherwise on 105. Five copies
+        ' When YousiBairitu is 1.4, the watermark is centred on x = 205 mm, otherwise on 105. Five copies
         ' run 50 mm apart; with PTop 11 their centres fall at 51, 101, 151, 201 and 251 mm.
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             sz = 72
             myFont.Dispose()
             myFont = New System.Drawing.Font(ml.Ό, sz, System.Drawing.FontStyle.Bold)

@@ -4,7 +4,7 @@ Partial Public Class insatu
     ''' <summary>
     ''' Draws one page's plan for the floor number held in bpn. It draws type-4 wall lines, type-41
     ''' dashed lines, type-6 opening corners, type-8 circles and type-9 squares, then their labels
-    ''' and bracing triangles, then the legend entries anchored at (-bqk, bql). Row columns used: 0
+    ''' and bracing triangles, then the legend entries anchored at (-PlanFrameHalfWidth, PlanFrameHalfHeight). Row columns used: 0
     ''' is the type, 1–4 are x1 y1 x2 y2, 7 is a colour code, 8 is the floor compared with bpn, and
     ''' 12 is the label orientation. Every ScaleTransform(1, -1) that flips y for text is paired
     ''' with a second one that restores it. Every Translate/Rotate pair is undone in reverse order.
@@ -32,11 +32,11 @@ Partial Public Class insatu
 
         Dim sf As New System.Drawing.StringFormat()
 
-        ' Label size for this section. With brh = 1 it is 300, or Fix(214.29) = 214 when bto is
+        ' Label size for this section. With PlanScale = 1 it is 300, or Fix(214.29) = 214 when YousiBairitu is
         ' 1.4.
-        sa = 600 / (1 + brh)
+        sa = 600 / (1 + PlanScale)
         fnt.Dispose()
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             sa = Fix(sa / 1.4)
         End If
 
@@ -442,7 +442,7 @@ Partial Public Class insatu
 
                         g.ScaleTransform(1, -1)
 
-                        If maincad.Radio軸組工法.Checked And brm = 1 And mh.Kaidate < 2 Then
+                        If maincad.Radio軸組工法.Checked And 筋かい表示Flg = 1 And mh.Kaidate < 2 Then
                             '軸組工法「上下階重複」の場合 ２階以上の筋交いは表示しない
                             Dim xx_last(4), yy_last(4)
 
@@ -1034,11 +1034,11 @@ Partial Public Class insatu
 
         End If
 
-        ' Legend size. With brh = 1 it is 450, or Fix(321.43) = 321 when bto is 1.4.
-        sa = 900 / (1 + brh)
+        ' Legend size. With PlanScale = 1 it is 450, or Fix(321.43) = 321 when YousiBairitu is 1.4.
+        sa = 900 / (1 + PlanScale)
         fnt.Dispose()
 
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             sa = Fix(sa / 1.4)
         End If
 
@@ -1048,8 +1048,8 @@ Partial Public Class insatu
             fnt = New System.Drawing.Font(ml.nri, sa, Drawing.FontStyle.Regular)
         End If
 
-        ' Legend entries sit in a row at (-bqk, bql). Each box spans bql+120 to bql+680 and the
-        ' circle spans bql+150 to bql+650, so both are centred on bql+400. A text y of -bql - 400
+        ' Legend entries sit in a row at (-PlanFrameHalfWidth, PlanFrameHalfHeight). Each box spans PlanFrameHalfHeight+120 to PlanFrameHalfHeight+680 and the
+        ' circle spans PlanFrameHalfHeight+150 to PlanFrameHalfHeight+650, so both are centred on PlanFrameHalfHeight+400. A text y of -PlanFrameHalfHeight - 400
         ' - Height/2 in flipped space centres the label on that same line. With Kaidate 0 there is
         ' no circle entry, so the square, dashed and dash-dot entries sit at offsets 150, 2500 and
         ' 4900. Otherwise the circle takes 150 and the others move to 2500, 4900 and 7400.
@@ -1076,16 +1076,16 @@ a:
                 End If
                 myPen.Width = 30
 
-                aryPoint(1) = bqk
-                aryPoint(2) = bql
+                aryPoint(1) = PlanFrameHalfWidth
+                aryPoint(2) = PlanFrameHalfHeight
                 g.DrawRectangle(myPen, -aryPoint(1) + 150, aryPoint(2) + 120, 560, 560)
                 g.ScaleTransform(1, -1)
 
                 BKmemo2 = New System.Drawing.SolidBrush(System.Drawing.Color.Black)
                 btv = ml.kjb
                 Kk2 = g.MeasureString(btv, fnt, 2000, sf)
-                KkXX = -bqk + 900
-                KkYY = -bql - 400 - Kk2.Height / 2
+                KkXX = -PlanFrameHalfWidth + 900
+                KkYY = -PlanFrameHalfHeight - 400 - Kk2.Height / 2
                 g.DrawString(btv, fnt, BKmemo2, KkXX, KkYY)
                 g.ScaleTransform(1, -1)
 a_2:
@@ -1103,16 +1103,16 @@ a_2:
                     Else
                         myPen = New System.Drawing.Pen(System.Drawing.Brushes.Black)
                     End If
-                    Box.X = -bqk + 2500
-                    Box.Y = bql + 120
+                    Box.X = -PlanFrameHalfWidth + 2500
+                    Box.Y = PlanFrameHalfHeight + 120
                     Box.Width = 560
                     Box.Height = 560
                     myPen.Width = 30
                     myPen.DashStyle = Drawing2D.DashStyle.Dash
                     g.DrawRectangle(myPen, Box)
 
-                    aryPoint(1) = bqk
-                    aryPoint(2) = bql
+                    aryPoint(1) = PlanFrameHalfWidth
+                    aryPoint(2) = PlanFrameHalfHeight
                     g.DrawLine(myPen, (-aryPoint(1) + 2500), (aryPoint(2) + 120), (-aryPoint(1) + 3060), (aryPoint(2) + 680))
                     g.DrawLine(myPen, (-aryPoint(1) + 2500), (aryPoint(2) + 680), (-aryPoint(1) + 3060), (aryPoint(2) + 120))
                     g.ScaleTransform(1, -1)
@@ -1120,8 +1120,8 @@ a_2:
                     BKmemo2 = New System.Drawing.SolidBrush(System.Drawing.Color.Black)
                     btv = ml.ljr
                     Kk2 = g.MeasureString(btv, fnt, 2000, sf)
-                    KkXX = -bqk + 3200
-                    KkYY = -bql - 400 - Kk2.Height / 2
+                    KkXX = -PlanFrameHalfWidth + 3200
+                    KkYY = -PlanFrameHalfHeight - 400 - Kk2.Height / 2
                     g.DrawString(btv, fnt, BKmemo2, KkXX, KkYY)
                     g.ScaleTransform(1, -1)
 
@@ -1141,15 +1141,15 @@ a_2:
                             myPen = New System.Drawing.Pen(System.Drawing.Brushes.Black)
                         End If
 
-                        Box.X = -bqk + 4900
-                        Box.Y = bql + 120
+                        Box.X = -PlanFrameHalfWidth + 4900
+                        Box.Y = PlanFrameHalfHeight + 120
                         Box.Width = 560
                         Box.Height = 560
                         myPen.Width = 30
                         myPen.DashStyle = Drawing2D.DashStyle.DashDot
                         g.DrawRectangle(myPen, Box)
-                        aryPoint(1) = bqk
-                        aryPoint(2) = bql
+                        aryPoint(1) = PlanFrameHalfWidth
+                        aryPoint(2) = PlanFrameHalfHeight
 
                         g.DrawLine(myPen, (-aryPoint(1) + 4900), (aryPoint(2) + 120), (-aryPoint(1) + 5460), (aryPoint(2) + 680))
                         g.DrawLine(myPen, (-aryPoint(1) + 4900), (aryPoint(2) + 680), (-aryPoint(1) + 5460), (aryPoint(2) + 120))
@@ -1158,8 +1158,8 @@ a_2:
                         BKmemo2 = New System.Drawing.SolidBrush(System.Drawing.Color.Black)
                         btv = ml.mrc
                         Kk2 = g.MeasureString(btv, fnt, 2000, sf)
-                        KkXX = -bqk + 5600
-                        KkYY = -bql - 400 - Kk2.Height / 2
+                        KkXX = -PlanFrameHalfWidth + 5600
+                        KkYY = -PlanFrameHalfHeight - 400 - Kk2.Height / 2
                         g.DrawString(btv, fnt, BKmemo2, KkXX, KkYY)
                         g.ScaleTransform(1, -1)
 
@@ -1185,8 +1185,8 @@ a2:
             Else
                 myPen = New System.Drawing.Pen(System.Drawing.Brushes.Black)
             End If
-            aryPoint(1) = bqk
-            aryPoint(2) = bql
+            aryPoint(1) = PlanFrameHalfWidth
+            aryPoint(2) = PlanFrameHalfHeight
             myPen.Width = 30
 
             g.DrawEllipse(myPen, -aryPoint(1) + 150, aryPoint(2) + 150, 500, 500)
@@ -1208,8 +1208,8 @@ a2:
 
             Kk2 = g.MeasureString(btv, fnt, 2000, sf)
 
-            KkXX = -bqk + 800
-            KkYY = -bql - 400 - Kk2.Height / 2
+            KkXX = -PlanFrameHalfWidth + 800
+            KkYY = -PlanFrameHalfHeight - 400 - Kk2.Height / 2
 
             g.DrawString(btv, fnt, BKmemo2, KkXX, KkYY)    '開口符号外チェックなし
             g.ScaleTransform(1, -1)
@@ -1233,16 +1233,16 @@ b:
                 End If
                 myPen.Width = 30
 
-                aryPoint(1) = bqk
-                aryPoint(2) = bql
+                aryPoint(1) = PlanFrameHalfWidth
+                aryPoint(2) = PlanFrameHalfHeight
                 g.DrawRectangle(myPen, -aryPoint(1) + 2500, aryPoint(2) + 120, 560, 560)
                 g.ScaleTransform(1, -1)
 
                 BKmemo2 = New System.Drawing.SolidBrush(System.Drawing.Color.Black)
                 btv = ml.kjb
                 Kk2 = g.MeasureString(btv, fnt, 2000, sf)
-                KkXX = -bqk + 3200
-                KkYY = -bql - 400 - Kk2.Height / 2
+                KkXX = -PlanFrameHalfWidth + 3200
+                KkYY = -PlanFrameHalfHeight - 400 - Kk2.Height / 2
                 g.DrawString(btv, fnt, BKmemo2, KkXX, KkYY)
                 g.ScaleTransform(1, -1)
 b_2:
@@ -1262,16 +1262,16 @@ b_2:
                     Else
                         myPen = New System.Drawing.Pen(System.Drawing.Brushes.Black)
                     End If
-                    Box.X = -bqk + 4900
-                    Box.Y = bql + 120
+                    Box.X = -PlanFrameHalfWidth + 4900
+                    Box.Y = PlanFrameHalfHeight + 120
                     Box.Width = 560
                     Box.Height = 560
                     myPen.Width = 30
                     myPen.DashStyle = Drawing2D.DashStyle.Dash
                     g.DrawRectangle(myPen, Box)
 
-                    aryPoint(1) = bqk
-                    aryPoint(2) = bql
+                    aryPoint(1) = PlanFrameHalfWidth
+                    aryPoint(2) = PlanFrameHalfHeight
                     g.DrawLine(myPen, (-aryPoint(1) + 4900), (aryPoint(2) + 120), (-aryPoint(1) + 5460), (aryPoint(2) + 680))
                     g.DrawLine(myPen, (-aryPoint(1) + 4900), (aryPoint(2) + 680), (-aryPoint(1) + 5460), (aryPoint(2) + 120))
                     g.ScaleTransform(1, -1)
@@ -1279,8 +1279,8 @@ b_2:
                     BKmemo2 = New System.Drawing.SolidBrush(System.Drawing.Color.Black)
                     btv = ml.ljr
                     Kk2 = g.MeasureString(btv, fnt, 2000, sf)
-                    KkXX = -bqk + 5600
-                    KkYY = -bql - 400 - Kk2.Height / 2
+                    KkXX = -PlanFrameHalfWidth + 5600
+                    KkYY = -PlanFrameHalfHeight - 400 - Kk2.Height / 2
                     g.DrawString(btv, fnt, BKmemo2, KkXX, KkYY)
                     g.ScaleTransform(1, -1)
 
@@ -1297,15 +1297,15 @@ b_2:
                             myPen = New System.Drawing.Pen(System.Drawing.Brushes.Black)
                         End If
 
-                        Box.X = -bqk + 7400
-                        Box.Y = bql + 120
+                        Box.X = -PlanFrameHalfWidth + 7400
+                        Box.Y = PlanFrameHalfHeight + 120
                         Box.Width = 560
                         Box.Height = 560
                         myPen.Width = 30
                         myPen.DashStyle = Drawing2D.DashStyle.DashDot
                         g.DrawRectangle(myPen, Box)
-                        aryPoint(1) = bqk
-                        aryPoint(2) = bql
+                        aryPoint(1) = PlanFrameHalfWidth
+                        aryPoint(2) = PlanFrameHalfHeight
 
                         g.DrawLine(myPen, (-aryPoint(1) + 7400), (aryPoint(2) + 120), (-aryPoint(1) + 7960), (aryPoint(2) + 680))
                         g.DrawLine(myPen, (-aryPoint(1) + 7400), (aryPoint(2) + 680), (-aryPoint(1) + 7960), (aryPoint(2) + 120))
@@ -1314,8 +1314,8 @@ b_2:
                         BKmemo2 = New System.Drawing.SolidBrush(System.Drawing.Color.Black)
                         btv = ml.mrc
                         Kk2 = g.MeasureString(btv, fnt, 2000, sf)
-                        KkXX = -bqk + 8100
-                        KkYY = -bql - 400 - Kk2.Height / 2
+                        KkXX = -PlanFrameHalfWidth + 8100
+                        KkYY = -PlanFrameHalfHeight - 400 - Kk2.Height / 2
                         g.DrawString(btv, fnt, BKmemo2, KkXX, KkYY)
                         g.ScaleTransform(1, -1)
 
@@ -1327,10 +1327,10 @@ b_2:
 c_2:
         ' The font is rebuilt at legend size because the bta path jumps here with the 600-based
         ' size still in fnt.
-        sa = 900 / (1 + brh)
+        sa = 900 / (1 + PlanScale)
         fnt.Dispose()
 
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             sa = Fix(sa / 1.4)
         End If
 
@@ -1352,14 +1352,14 @@ c_2:
             myPen = New System.Drawing.Pen(System.Drawing.Brushes.Black)
             BKmemo2 = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(208, 208, 208)))
 
-            aryPoint(1) = bqk
-            aryPoint(2) = bql
-            ' A grey circle 340 across from bql+230, centred on bql+400 like the other entries.
-            g.FillEllipse(BKmemo2, -bqk + 5100, aryPoint(2) + 230, 340, 340)
+            aryPoint(1) = PlanFrameHalfWidth
+            aryPoint(2) = PlanFrameHalfHeight
+            ' A grey circle 340 across from PlanFrameHalfHeight+230, centred on PlanFrameHalfHeight+400 like the other entries.
+            g.FillEllipse(BKmemo2, -PlanFrameHalfWidth + 5100, aryPoint(2) + 230, 340, 340)
 
             myPen.Width = 30
 
-            g.DrawEllipse(myPen, -bqk + 5100, aryPoint(2) + 230, 340, 340)
+            g.DrawEllipse(myPen, -PlanFrameHalfWidth + 5100, aryPoint(2) + 230, 340, 340)
             g.ScaleTransform(1, -1)
 
             BKmemo2 = New System.Drawing.SolidBrush(System.Drawing.Color.Black)
@@ -1372,8 +1372,8 @@ c_2:
 
             btv = ml.ΠА
 
-            KkXX = -bqk + 5600
-            KkYY = -bql - 400 - Kk2.Height / 2
+            KkXX = -PlanFrameHalfWidth + 5600
+            KkYY = -PlanFrameHalfHeight - 400 - Kk2.Height / 2
 
             g.DrawString(btv, fnt, BKmemo2, KkXX, KkYY)
 

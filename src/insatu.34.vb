@@ -27,9 +27,9 @@ Partial Public Class insatu
         ' With no axes there is nothing to label, so fonts are never created.
         If mh.SinCount = 0 Then Exit Sub
         '文字列を描画する
-        f_size = CSng(900 / (1 + brh))
+        f_size = CSng(900 / (1 + PlanScale))
         ' In 1.4 mode the size is cut further and truncated, e.g. 90 / 1.4 = 64.28 becomes 64.
-        If bto = 1.4 Then f_size = Fix(f_size / 1.4)
+        If YousiBairitu = 1.4 Then f_size = Fix(f_size / 1.4)
 
 
         If mh.InsatuFont = ml.Ό Then
@@ -93,7 +93,7 @@ Partial Public Class insatu
                 '描画位置
 
                 drawPoint.X = CSng(Int(Val(mh.SinData(i, 1))) - Math.Round(StringSize.Width / 2, 0))
-                drawPoint.Y = CSng(Int(bql) - Math.Round(StringSize.Height, 0) - 50)
+                drawPoint.Y = CSng(Int(PlanFrameHalfHeight) - Math.Round(StringSize.Height, 0) - 50)
 
                 '指定された位置に文字列を描画する
                 cg.DrawString(GetJikumei, baseFont, myBrush3, drawPoint.X, drawPoint.Y)
@@ -143,7 +143,7 @@ Partial Public Class insatu
 
                 '描画位置
 
-                drawPoint.X = CSng(Int(bqk) - 150 - Math.Round(StringSize.Width, 0))
+                drawPoint.X = CSng(Int(PlanFrameHalfWidth) - 150 - Math.Round(StringSize.Width, 0))
                 ' The Y coordinate is negated because text is drawn in the flipped space.
                 ' Subtracting half the height centres the label on its grid line.
                 drawPoint.Y = CSng(-Int(Val(mh.SinData(i, 2))) - Math.Round(StringSize.Height / 2, 0))
@@ -247,21 +247,21 @@ Partial Public Class insatu
     ''' <summary>
     ''' Undoes the plan frame of 図要素描画03 in reverse order, so the next drawing on the page (the
     ''' second floor of a shared sheet, or a title in millimetres) starts from the page again. It
-    ''' needs the brh, bps, bpt, brk, bri and brj that 図要素描画03 used.
+    ''' needs the PlanScale, PrintableWidth, PrintableHeight, 縮小印刷Flg, bri and brj that 図要素描画03 used.
     ''' </summary>
     Private Sub 図要素描画12(ByVal cg As Graphics)
-        cg.ScaleTransform(1 / brh, -1 / brh)
+        cg.ScaleTransform(1 / PlanScale, -1 / PlanScale)
 
-        ' The vertical shift is 図要素描画03's: two floors on a sheet (brk 1 with bri) put the first
+        ' The vertical shift is 図要素描画03's: two floors on a sheet (縮小印刷Flg 1 with bri) put the first
         ' (brj 1) high and the second low; otherwise one plan sits in the middle.
-        If brk = 1 And bri Then
+        If 縮小印刷Flg = 1 And bri Then
             If brj = 1 Then
-                cg.TranslateTransform(-bps / 2, -bpt / 2 + 74)
+                cg.TranslateTransform(-PrintableWidth / 2, -PrintableHeight / 2 + 74)
             Else
-                cg.TranslateTransform(-bps / 2, -bpt / 2 - 46)
+                cg.TranslateTransform(-PrintableWidth / 2, -PrintableHeight / 2 - 46)
             End If
         Else
-            cg.TranslateTransform(-bps / 2, -bpt / 2 + 33)
+            cg.TranslateTransform(-PrintableWidth / 2, -PrintableHeight / 2 + 33)
         End If
 
         System.Threading.Thread.Sleep(100)

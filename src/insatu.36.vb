@@ -24,17 +24,17 @@ Partial Public Class insatu
         aa.PageUnit = GraphicsUnit.Millimeter
 
 
-        ' Left margin shrinks as bpu grows: bpu 3 gives 17 mm, and any bpu above 5 is held at 15
+        ' Left margin shrinks as PrintableOffsetX grows: PrintableOffsetX 3 gives 17 mm, and any PrintableOffsetX above 5 is held at 15
         ' mm.
-        If bpu <= 5 Then
-            PLeft = 20 - bpu
+        If PrintableOffsetX <= 5 Then
+            PLeft = 20 - PrintableOffsetX
         Else
             PLeft = 15
         End If
 
-        ' Same rule for the top margin: bpv 2 gives 14 mm, above 5 it stays at 11 mm.
-        If bpv <= 5 Then
-            PTop = 16 - bpv
+        ' Same rule for the top margin: PrintableOffsetY 2 gives 14 mm, above 5 it stays at 11 mm.
+        If PrintableOffsetY <= 5 Then
+            PTop = 16 - PrintableOffsetY
         Else
             PTop = 11
         End If
@@ -72,9 +72,9 @@ Partial Public Class insatu
         font = New Font(InsatuFont, Size, FontStyle.Regular)
 
         Cx = PLeft
-        ' Header rows are 3 mm apart; when bto is 1.4 the whole block sits 5 mm lower than
+        ' Header rows are 3 mm apart; when YousiBairitu is 1.4 the whole block sits 5 mm lower than
         ' otherwise.
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             Cy = PTop - 5
         Else
             Cy = PTop - 10
@@ -85,7 +85,7 @@ Partial Public Class insatu
 
         btv = Komoku(0)
         Cx = PLeft
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             Cy = PTop - 2
         Else
             Cy = PTop - 7
@@ -96,7 +96,7 @@ Partial Public Class insatu
             If Komoku(7) <> "" Then
                 btv = ml.sne() & Komoku(7)
                 Cx = PLeft
-                If bto = 1.4 Then
+                If YousiBairitu = 1.4 Then
                     Cy = PTop + 1
                 Else
                     Cy = PTop - 4
@@ -110,14 +110,14 @@ Partial Public Class insatu
                 ' The condition row moves down one row only when the Komoku(7) row was printed, so
                 ' no gap is left.
                 If Komoku(7) <> "" Then
-                    If bto = 1.4 Then
+                    If YousiBairitu = 1.4 Then
                         Cy = PTop + 4
                     Else
                         Cy = PTop - 1
                     End If
                 Else
 
-                    If bto = 1.4 Then
+                    If YousiBairitu = 1.4 Then
 
                         Cy = PTop + 1
 
@@ -132,7 +132,7 @@ Partial Public Class insatu
                 aa.DrawString(btv, font, System.Drawing.Brushes.Black, Cx, Cy)
             End If
         End If
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             Size = 72 ' フォントサイズ
             font = New Font(ml.Ό(), Size, FontStyle.Bold)
 
@@ -161,7 +161,7 @@ Partial Public Class insatu
             Size = 72 ' フォントサイズ
             font = New Font(ml.Ό(), Size, FontStyle.Bold)
 
-            ' With bto other than 1.4 the watermark text changes and is centred on x = 105 mm.
+            ' With YousiBairitu other than 1.4 the watermark text changes and is centred on x = 105 mm.
             btw = ml.nsq()
             rectF1 = aa.MeasureString(btw, font, 5000, sf)
             Cx = 105 - (rectF1.Width) / 2
@@ -190,37 +190,37 @@ Partial Public Class insatu
 
         '＊２０１９．２．１５ページ数修正（CheckPage印刷全て）START
         If Checkページ印刷.Checked = True Then
-            ' A stored page number from bth is used only when it is above the running counter btg,
-            ' so numbers never go backwards; btg then jumps to it.
-            If bpj = 31 And Check平面図.Checked = True And bth(1) > 0 And bth(1) > btg Then
-                btv = ml.nsy() & bth(1)
-                btg = bth(1)
+            ' A stored page number from SectionStartPage is used only when it is above the running counter RunningPageNo,
+            ' so numbers never go backwards; RunningPageNo then jumps to it.
+            If bpj = 31 And Check平面図.Checked = True And SectionStartPage(1) > 0 And SectionStartPage(1) > RunningPageNo Then
+                btv = ml.nsy() & SectionStartPage(1)
+                RunningPageNo = SectionStartPage(1)
                 '２０１９．６．９x
-            ElseIf bpj = 32 And Check金物一覧表.Checked = True And Check平面図金物.Checked = True And bth(30) + 1 > 0 And bth(30) + 1 > btg Then
-                btv = ml.nsy() & bth(30) + 1
-                btg = bth(30) + 1
-            ElseIf bpj = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked = True And bth(30) + 1 > 0 And bth(30) + 1 > btg Then
-                btv = ml.nsy() & bth(30) + 1
-                btg = bth(30) + 1
+            ElseIf bpj = 32 And Check金物一覧表.Checked = True And Check平面図金物.Checked = True And SectionStartPage(30) + 1 > 0 And SectionStartPage(30) + 1 > RunningPageNo Then
+                btv = ml.nsy() & SectionStartPage(30) + 1
+                RunningPageNo = SectionStartPage(30) + 1
+            ElseIf bpj = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked = True And SectionStartPage(30) + 1 > 0 And SectionStartPage(30) + 1 > RunningPageNo Then
+                btv = ml.nsy() & SectionStartPage(30) + 1
+                RunningPageNo = SectionStartPage(30) + 1
             ElseIf Check表紙.Checked = True Then
-                btv = ml.nsy() & btg
+                btv = ml.nsy() & RunningPageNo
             ElseIf Fix(Val(Text印刷開始番号.Text)) <= 0 Then
-                btv = ml.nsy() & btg
+                btv = ml.nsy() & RunningPageNo
 
             Else
-                ' Offset by the start number: btg 3 with start 5 prints 7.
-                btv = ml.nsy() & btg + (Fix(Val(Text印刷開始番号.Text))) - 1
+                ' Offset by the start number: RunningPageNo 3 with start 5 prints 7.
+                btv = ml.nsy() & RunningPageNo + (Fix(Val(Text印刷開始番号.Text))) - 1
 
             End If
-            ' btg advances once per header drawn, whichever branch set the text.
-            btg = btg + 1
+            ' RunningPageNo advances once per header drawn, whichever branch set the text.
+            RunningPageNo = RunningPageNo + 1
             If Check頁印刷中央下.Checked = True Then 'チェックされているとき
                 btv = btv + ml.nsz()
 
                 rectF1 = aa.MeasureString(btv, font, 1000, sf)
-                If bto = 1 Then
+                If YousiBairitu = 1 Then
 
-                    ' Centred on PLeft + 90 when bto is 1, else on PLeft + 180; the bottom edge
+                    ' Centred on PLeft + 90 when YousiBairitu is 1, else on PLeft + 180; the bottom edge
                     ' ends at PTop + 275.
                     Cx = PLeft + 90 - rectF1.Width / 2
                 Else
@@ -232,9 +232,9 @@ Partial Public Class insatu
                 aa.DrawString(btv, font, System.Drawing.Brushes.Black, Cx, Cy)
             Else
                 rectF1 = aa.MeasureString(btv, font, 1000, sf)
-                If bto = 1 Then
+                If YousiBairitu = 1 Then
 
-                    ' Right-aligned so the text ends at PLeft + 175, or PLeft + 385 when bto is
+                    ' Right-aligned so the text ends at PLeft + 175, or PLeft + 385 when YousiBairitu is
                     ' not 1.
                     Cx = PLeft + 175 - rectF1.Width
 

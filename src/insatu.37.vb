@@ -1,7 +1,7 @@
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 
-    Private bth(30) As Object
+    Private SectionStartPage(30) As Object
 
     ''' <summary>
     ''' Draws one page's header, watermark and page number. It also overwrites the shared margins
@@ -28,17 +28,17 @@ Partial Public Class insatu
 
         ' All coordinates and sizes below are in millimetres.
         g.PageUnit = GraphicsUnit.Millimeter
-        ' Values up to 5 narrow the left margin, e.g. bpu 3 gives 17 mm. Anything above 5 falls
+        ' Values up to 5 narrow the left margin, e.g. PrintableOffsetX 3 gives 17 mm. Anything above 5 falls
         ' back to 15 mm.
-        If bpu <= 5 Then
-            ma.mh.PLeft = 20 - bpu
+        If PrintableOffsetX <= 5 Then
+            ma.mh.PLeft = 20 - PrintableOffsetX
         Else
             ma.mh.PLeft = 15
         End If
 
-        ' The top margin works the same way, e.g. bpv 2 gives 14 mm and above 5 gives 11 mm.
-        If bpv <= 5 Then
-            ma.mh.PTop = 16 - bpv
+        ' The top margin works the same way, e.g. PrintableOffsetY 2 gives 14 mm and above 5 gives 11 mm.
+        If PrintableOffsetY <= 5 Then
+            ma.mh.PTop = 16 - PrintableOffsetY
         Else
             ma.mh.PTop = 11
         End If
@@ -86,8 +86,8 @@ Partial Public Class insatu
         fontSize = 8
         prFont = New Font(ma.mh.InsatuFont, fontSize, FontStyle.Regular)
         x = ma.mh.PLeft
-        ' The header lines sit 3 mm apart, and the whole block starts 5 mm lower when bto is 1.4.
-        If bto = 1.4 Then
+        ' The header lines sit 3 mm apart, and the whole block starts 5 mm lower when YousiBairitu is 1.4.
+        If YousiBairitu = 1.4 Then
             y = ma.mh.PTop - 5
         Else
             y = ma.mh.PTop - 10
@@ -97,7 +97,7 @@ Partial Public Class insatu
         '課題
         btv = ma.mh.Komoku(0)
         x = ma.mh.PLeft
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             y = ma.mh.PTop - 2
         Else
             y = ma.mh.PTop - 7
@@ -109,7 +109,7 @@ Partial Public Class insatu
             If ma.mh.Komoku(7) <> "" Then
                 btv = (ma.ml.sne() & ma.mh.Komoku(7))
                 x = ma.mh.PLeft
-                If bto = 1.4 Then
+                If YousiBairitu = 1.4 Then
                     y = ma.mh.PTop + 1
                 Else
                     y = ma.mh.PTop - 4
@@ -120,13 +120,13 @@ Partial Public Class insatu
             If ma.mh.Komoku(4) <> "" Then
                 btv = (ma.ml.snf() & ma.mh.Komoku(4))
                 If ma.mh.Komoku(7) <> "" Then
-                    If bto = 1.4 Then
+                    If YousiBairitu = 1.4 Then
                         y = ma.mh.PTop + 4
                     Else
                         y = ma.mh.PTop - 1
                     End If
                 Else
-                    If bto = 1.4 Then
+                    If YousiBairitu = 1.4 Then
                         y = ma.mh.PTop + 1
                     Else
                         y = ma.mh.PTop - 4
@@ -139,7 +139,7 @@ Partial Public Class insatu
         End If
 
         '社名
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             prFont.Dispose()
             fontSize = 72
             prFont = New Font(ma.ml.Ό(), fontSize, FontStyle.Bold)
@@ -206,33 +206,33 @@ Partial Public Class insatu
         '頁数
         If Checkページ印刷.Checked Then
 
-            ' btg counts pages across calls. A stored page number is used only when it is ahead of
+            ' RunningPageNo counts pages across calls. A stored page number is used only when it is ahead of
             ' the counter, so numbering never goes back.
-            If bpj = 31 And Check平面図.Checked And bth(1) > 0 And bth(1) > btg Then
-                btv = ma.ml.nsy() & bth(1)
-                btg = bth(1)
-            ElseIf bpj = 32 And Check金物一覧表.Checked And Check平面図金物.Checked And bth(30) + 1 > 0 And bth(30) + 1 > btg Then
-                btv = ma.ml.nsy() & bth(30) + 1
-                btg = bth(30) + 1
-            ElseIf bpj = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked And bth(30) + 1 > 0 And bth(30) + 1 > btg Then
-                btv = ma.ml.nsy() & bth(30) + 1
-                btg = bth(30) + 1
+            If bpj = 31 And Check平面図.Checked And SectionStartPage(1) > 0 And SectionStartPage(1) > RunningPageNo Then
+                btv = ma.ml.nsy() & SectionStartPage(1)
+                RunningPageNo = SectionStartPage(1)
+            ElseIf bpj = 32 And Check金物一覧表.Checked And Check平面図金物.Checked And SectionStartPage(30) + 1 > 0 And SectionStartPage(30) + 1 > RunningPageNo Then
+                btv = ma.ml.nsy() & SectionStartPage(30) + 1
+                RunningPageNo = SectionStartPage(30) + 1
+            ElseIf bpj = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked And SectionStartPage(30) + 1 > 0 And SectionStartPage(30) + 1 > RunningPageNo Then
+                btv = ma.ml.nsy() & SectionStartPage(30) + 1
+                RunningPageNo = SectionStartPage(30) + 1
             ElseIf Check表紙.Checked Then
-                btv = ma.ml.nsy() & btg
+                btv = ma.ml.nsy() & RunningPageNo
             ElseIf Fix(Val(Text印刷開始番号.Text)) <= 0 Then
-                btv = ma.ml.nsy() & btg
+                btv = ma.ml.nsy() & RunningPageNo
             Else
                 ' + binds tighter than &, so the sum is formed first. For example, a start number
-                ' of 5 with btg 1 prints 5.
-                btv = ma.ml.nsy() & btg + Fix(Val(Text印刷開始番号.Text)) - 1
+                ' of 5 with RunningPageNo 1 prints 5.
+                btv = ma.ml.nsy() & RunningPageNo + Fix(Val(Text印刷開始番号.Text)) - 1
             End If
             ' The counter advances for every page, whatever number was printed.
-            btg += 1
+            RunningPageNo += 1
 
             If Check頁印刷中央下.Checked Then
                 btv = btv & ma.ml.nsz()
                 textSize = g.MeasureString(btv, prFont, 1000, sf)
-                If bto = 1 Then
+                If YousiBairitu = 1 Then
                     x = (ma.mh.PLeft + 90) - textSize.Width / 2
                 Else
                     x = (ma.mh.PLeft + 180) - textSize.Width / 2
@@ -244,7 +244,7 @@ Partial Public Class insatu
 
             Else
                 textSize = g.MeasureString(btv, prFont, 1000, sf)
-                If bto = 1 Then
+                If YousiBairitu = 1 Then
                     x = (ma.mh.PLeft + 175) - textSize.Width
                 Else
                     x = (ma.mh.PLeft + 385) - textSize.Width

@@ -35,7 +35,7 @@ Partial Public Class insatu
         gr.DrawString(btv, myFont, Drawing.Brushes.Black, MojiWidth, MojiHeight)
 
         '座標変換・拡大
-        gr.TranslateTransform(CSng(bps / 2 - 20), CSng(bpt / 2 + 50))
+        gr.TranslateTransform(CSng(PrintableWidth / 2 - 20), CSng(PrintableHeight / 2 + 50))
         ' World units are hundredths of a page unit and y points up from here on. A KakuSunpo
         ' value of 3000 therefore spans 30 page units upward from the origin.
         gr.ScaleTransform(1 / 100, -1 / 100)
@@ -820,7 +820,7 @@ Partial Public Class insatu
         ' This must come after the scale undo. Because each transform call is applied ahead of the
         ' existing ones, undoing the translation first would leave it scaled by 1/100 and not
         ' cancel it.
-        gr.TranslateTransform(-bps / 2 + 20, -bpt / 2 - 50)
+        gr.TranslateTransform(-PrintableWidth / 2 + 20, -PrintableHeight / 2 - 50)
 
         Pen.Dispose()
         myBrush.Dispose()

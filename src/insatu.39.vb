@@ -91,7 +91,7 @@ Partial Public Class insatu
 
 寸法印刷20:
             bqx = bqx + 3
-            bqz = bqx
+            ColumnLineTopY = bqx
             g.DrawLine(p, mh.PLeft + 2, bqx, mh.PLeft + 168, bqx)
             ' Diagonal rule across the corner heading cell, from the table top to the bottom of
             ' the heading row at column 45.
@@ -159,49 +159,49 @@ Partial Public Class insatu
             g.DrawLine(p, mh.PLeft + 168, bqy, mh.PLeft + 168, bqx)
             ' The rule at 35 spans only the two value rows, splitting the label column into a
             ' direction label and X or Y.
-            g.DrawLine(p, mh.PLeft + 35, bqz, mh.PLeft + 35, bqx)
+            g.DrawLine(p, mh.PLeft + 35, ColumnLineTopY, mh.PLeft + 35, bqx)
 
         End If
 
-        brh = 1
+        PlanScale = 1
         ' Drawings within ±9000 use a frame half-width of 10000. Otherwise the overflow rounds
         ' down to thousands and adds 1000: a largest extent of 12500 gives 3500, then 14000, and
-        ' brh = 10000 / 14000.
+        ' PlanScale = 10000 / 14000.
         If (mh.DxfWidthX(0) > -9000) And (mh.DxfWidthX(1) < 9000) And (mh.DxfHeightX(1) < 9000) Then
-            bqk = 10000
-            bql = 10000
+            PlanFrameHalfWidth = 10000
+            PlanFrameHalfHeight = 10000
         Else
-            brg = Math.Abs(mh.DxfWidthX(0)) - 9000
-            If (brg < Math.Abs(mh.DxfWidthX(1)) - 9000) Then brg = Math.Abs(mh.DxfWidthX(1)) - 9000
-            If (brg < Math.Abs(mh.DxfHeightX(1)) - 9000) Then brg = Math.Abs(mh.DxfHeightX(1)) - 9000
-            bqk = 10000 + Fix(brg / 1000) * 1000 + 1000
-            bql = 10000 + Fix(brg / 1000) * 1000 + 1000
-            brh = 10000 / bqk
+            PlanExtentOverflow = Math.Abs(mh.DxfWidthX(0)) - 9000
+            If (PlanExtentOverflow < Math.Abs(mh.DxfWidthX(1)) - 9000) Then PlanExtentOverflow = Math.Abs(mh.DxfWidthX(1)) - 9000
+            If (PlanExtentOverflow < Math.Abs(mh.DxfHeightX(1)) - 9000) Then PlanExtentOverflow = Math.Abs(mh.DxfHeightX(1)) - 9000
+            PlanFrameHalfWidth = 10000 + Fix(PlanExtentOverflow / 1000) * 1000 + 1000
+            PlanFrameHalfHeight = 10000 + Fix(PlanExtentOverflow / 1000) * 1000 + 1000
+            PlanScale = 10000 / PlanFrameHalfWidth
         End If
         ' Y only widens the frame beyond the X result, so both elevations share one scale.
         If (mh.DxfWidthY(0) > -9000) And (mh.DxfWidthY(1) < 9000) And (mh.DxfHeightY(1) < 9000) Then
         Else
-            brg = Math.Abs(mh.DxfWidthY(0)) - 9000
-            If (brg < Math.Abs(mh.DxfWidthY(1)) - 9000) Then brg = Math.Abs(mh.DxfWidthY(1)) - 9000
-            If (brg < Math.Abs(mh.DxfHeightY(1)) - 9000) Then brg = Math.Abs(mh.DxfHeightY(1)) - 9000
-            If (bqk < 10000 + Fix(brg / 1000) * 1000 + 1000) Then
-                bqk = 10000 + Fix(brg / 1000) * 1000 + 1000
-                bql = 10000 + Fix(brg / 1000) * 1000 + 1000
-                brh = 10000 / bqk
+            PlanExtentOverflow = Math.Abs(mh.DxfWidthY(0)) - 9000
+            If (PlanExtentOverflow < Math.Abs(mh.DxfWidthY(1)) - 9000) Then PlanExtentOverflow = Math.Abs(mh.DxfWidthY(1)) - 9000
+            If (PlanExtentOverflow < Math.Abs(mh.DxfHeightY(1)) - 9000) Then PlanExtentOverflow = Math.Abs(mh.DxfHeightY(1)) - 9000
+            If (PlanFrameHalfWidth < 10000 + Fix(PlanExtentOverflow / 1000) * 1000 + 1000) Then
+                PlanFrameHalfWidth = 10000 + Fix(PlanExtentOverflow / 1000) * 1000 + 1000
+                PlanFrameHalfHeight = 10000 + Fix(PlanExtentOverflow / 1000) * 1000 + 1000
+                PlanScale = 10000 / PlanFrameHalfWidth
             End If
         End If
 
-        ' At brh 1, the 20000-unit frame spans 170 page units.
-        brh = brh * 0.0085
-        ' PLeft and PTop are reset only after the tables, so they move the elevations alone; a bpu
+        ' At PlanScale 1, the 20000-unit frame spans 170 page units.
+        PlanScale = PlanScale * 0.0085
+        ' PLeft and PTop are reset only after the tables, so they move the elevations alone; a PrintableOffsetX
         ' of 3 gives PLeft 2.
-        If (bpu <= 5) Then
-            mh.PLeft = 5 - bpu
+        If (PrintableOffsetX <= 5) Then
+            mh.PLeft = 5 - PrintableOffsetX
         Else
             mh.PLeft = 0
         End If
-        If (bpv <= 5) Then
-            mh.PTop = 5 - bpv
+        If (PrintableOffsetY <= 5) Then
+            mh.PTop = 5 - PrintableOffsetY
         Else
             mh.PTop = 0
         End If
@@ -211,20 +211,20 @@ Partial Public Class insatu
             If (brj = 1) Then
                 ' The X elevation is drawn first with its baseline 100 below PTop; the Y elevation
                 ' uses 209.
-                g.TranslateTransform(bps / 2, 100 + mh.PTop)
+                g.TranslateTransform(PrintableWidth / 2, 100 + mh.PTop)
             Else
-                g.TranslateTransform(bps / 2, 209 + mh.PTop)
+                g.TranslateTransform(PrintableWidth / 2, 209 + mh.PTop)
             End If
 
             ' The negative Y scale makes drawing coordinates run upward from the baseline.
-            g.ScaleTransform(brh, -brh)
+            g.ScaleTransform(PlanScale, -PlanScale)
             System.Threading.Thread.Sleep(100)
             Application.DoEvents()
-            dxfXY(1) = Int(bqk)
-            ' Dividing by brh keeps the frame 10 page units below and 80 above the baseline at any
+            dxfXY(1) = Int(PlanFrameHalfWidth)
+            ' Dividing by PlanScale keeps the frame 10 page units below and 80 above the baseline at any
             ' scale.
-            dxfXY(2) = Int(10 / brh)
-            dxfXY(3) = Int(80 / brh)
+            dxfXY(2) = Int(10 / PlanScale)
+            dxfXY(3) = Int(80 / PlanScale)
 
             If (Checkカラー印刷.Checked = True) Then p = New Pen(Brushes.Orange) Else p = New Pen(Brushes.Black)
 
@@ -253,7 +253,7 @@ Partial Public Class insatu
 
             If (Checkカラー印刷.Checked = True) Then myBrush = New SolidBrush(Color.Red) Else myBrush = New SolidBrush(Color.Black)
 
-            btv = ml.倍率50000下余白() : msz = g.MeasureString(btv, f, 2000, sf) : pleft = Int(bqk) + 100 : ptop = -msz.Height / 2
+            btv = ml.倍率50000下余白() : msz = g.MeasureString(btv, f, 2000, sf) : pleft = Int(PlanFrameHalfWidth) + 100 : ptop = -msz.Height / 2
             g.DrawString(btv, f, myBrush, pleft, ptop)
 
             g.ScaleTransform(1, -1)
@@ -374,8 +374,8 @@ Partial Public Class insatu
             ' Undoes the scale and then the shift in reverse order, so the Y elevation starts from
             ' page coordinates.
             If (brj = 1) Then
-                g.ScaleTransform(1 / brh, -1 / brh)
-                g.TranslateTransform(-bps / 2, -100 - mh.PTop)
+                g.ScaleTransform(1 / PlanScale, -1 / PlanScale)
+                g.TranslateTransform(-PrintableWidth / 2, -100 - mh.PTop)
                 brj = 2
                 System.Threading.Thread.Sleep(100)
                 Application.DoEvents()
@@ -387,8 +387,8 @@ Partial Public Class insatu
         ' Restores brj and the page coordinates after the Y elevation, so later printing on g is
         ' unaffected.
         brj = 1
-        g.ScaleTransform(1 / brh, -1 / brh)
-        g.TranslateTransform(-bps / 2, -209 - mh.PTop)
+        g.ScaleTransform(1 / PlanScale, -1 / PlanScale)
+        g.TranslateTransform(-PrintableWidth / 2, -209 - mh.PTop)
         System.Threading.Thread.Sleep(100)
         Application.DoEvents()
     End Sub

@@ -593,12 +593,12 @@ L1:
                 If mh.YukaSyuturyokuData1(pc, 5) = 2 And bn = ml.ҹ Then
                     pstr = ml.ΠΥ
                 ElseIf mh.YukaSyuturyokuData1(pc, 5) = 2 And bn <> ml.ҹ Then
-                    ' Names longer than 3 characters go through tbr with pstr already holding
+                    ' Names longer than 3 characters go through TruncatePstrToByteLimit with pstr already holding
                     ' the raw name; pstr is then read back and prefixed. Shorter names are
                     ' prefixed directly.
                     If Len(mh.YukaSyuturyokuData1(pc, 8)) > 3 Then
                         pstr = mh.YukaSyuturyokuData1(pc, 8)
-                        tbr()
+                        TruncatePstrToByteLimit()
                         pstr = ml.ΠΦ & pstr
                     Else
                         pstr = ml.ΠΦ & mh.YukaSyuturyokuData1(pc, 8)
@@ -616,7 +616,7 @@ L1:
                 ElseIf mh.YukaSyuturyokuData1(pc, 5) = 500 And bn <> ml.ҹ Then
                     If Len(mh.YukaSyuturyokuData1(pc, 8)) > 3 Then
                         pstr = mh.YukaSyuturyokuData1(pc, 8)
-                        tbr()
+                        TruncatePstrToByteLimit()
                         pstr = ml.ΠΨ & pstr
                     Else
                         pstr = ml.ΠΨ & mh.YukaSyuturyokuData1(pc, 8)
@@ -624,7 +624,7 @@ L1:
                 Else
                     If Len(mh.YukaSyuturyokuData1(pc, 8)) > 3 Then
                         pstr = mh.YukaSyuturyokuData1(pc, 8)
-                        tbr()
+                        TruncatePstrToByteLimit()
                         pstr = ml.ΠΩ & pstr
                     Else
                         pstr = ml.ΠΩ & mh.YukaSyuturyokuData1(pc, 8)
@@ -642,7 +642,7 @@ L1:
                 ElseIf mh.YukaSyuturyokuData2(pc, 5) = 2 And bn <> ml.ҹ Then
                     If Len(mh.YukaSyuturyokuData2(pc, 8)) > 3 Then
                         pstr = mh.YukaSyuturyokuData2(pc, 8)
-                        tbr()
+                        TruncatePstrToByteLimit()
                         pstr = ml.ΠΦ & pstr
                     Else
                         pstr = ml.ΠΦ & mh.YukaSyuturyokuData2(pc, 8)
@@ -660,7 +660,7 @@ L1:
                 ElseIf mh.YukaSyuturyokuData2(pc, 5) = 500 And bn <> ml.ҹ Then
                     If Len(mh.YukaSyuturyokuData2(pc, 8)) > 3 Then
                         pstr = mh.YukaSyuturyokuData2(pc, 8)
-                        tbr()
+                        TruncatePstrToByteLimit()
                         pstr = ml.ΠΨ & pstr
                     Else
                         pstr = ml.ΠΨ & mh.YukaSyuturyokuData2(pc, 8)
@@ -668,7 +668,7 @@ L1:
                 Else
                     If Len(mh.YukaSyuturyokuData2(pc, 8)) > 3 Then
                         pstr = mh.YukaSyuturyokuData2(pc, 8)
-                        tbr()
+                        TruncatePstrToByteLimit()
                         pstr = ml.ΠΩ & pstr
                     Else
                         pstr = ml.ΠΩ & mh.YukaSyuturyokuData2(pc, 8)
@@ -1175,7 +1175,7 @@ L2:
                         ElseIf mh.YukaSyuturyokuData2(pc, 5) = 2 And mh.YukaSyuturyokuData2(pc, 8) <> ml.ҹ Then
                             If Len(mh.YukaSyuturyokuData2(pc, 8)) > 3 Then
                                 pstr = mh.YukaSyuturyokuData2(pc, 8)
-                                tbr()
+                                TruncatePstrToByteLimit()
                                 pstr = ml.ΠΦ & pstr
                             Else
                                 pstr = ml.ΠΦ & mh.YukaSyuturyokuData2(pc, 8)
@@ -1193,7 +1193,7 @@ L2:
                         ElseIf mh.YukaSyuturyokuData2(pc, 5) = 500 And bn <> ml.ҹ Then
                             If Len(mh.YukaSyuturyokuData2(pc, 8)) > 3 Then
                                 pstr = mh.YukaSyuturyokuData2(pc, 8)
-                                tbr()
+                                TruncatePstrToByteLimit()
                                 pstr = ml.ΠΨ & pstr
                             Else
                                 pstr = ml.ΠΨ & mh.YukaSyuturyokuData2(pc, 8)
@@ -1201,7 +1201,7 @@ L2:
                         Else
                             If Len(mh.YukaSyuturyokuData2(pc, 8)) > 3 Then
                                 pstr = mh.YukaSyuturyokuData2(pc, 8)
-                                tbr()
+                                TruncatePstrToByteLimit()
                                 pstr = ml.ΠΩ & pstr
                             Else
                                 pstr = ml.ΠΩ & mh.YukaSyuturyokuData2(pc, 8)
@@ -1213,7 +1213,7 @@ L2:
                         ElseIf mh.YukaSyuturyokuData3(pc, 5) = 2 And mh.YukaSyuturyokuData3(pc, 8) <> ml.ҹ Then
                             If Len(mh.YukaSyuturyokuData3(pc, 8)) > 3 Then
                                 pstr = mh.YukaSyuturyokuData3(pc, 8)
-                                tbr()
+                                TruncatePstrToByteLimit()
                                 pstr = ml.ΠΦ & pstr
                             Else
                                 pstr = ml.ΠΦ & mh.YukaSyuturyokuData3(pc, 8)
@@ -1227,7 +1227,7 @@ L2:
                         Else
                             If Len(mh.YukaSyuturyokuData3(pc, 8)) > 3 Then
                                 pstr = mh.YukaSyuturyokuData3(pc, 8)
-                                tbr()
+                                TruncatePstrToByteLimit()
                                 pstr = ml.ΠΩ & pstr
                             Else
                                 pstr = ml.ΠΩ & mh.YukaSyuturyokuData3(pc, 8)

@@ -7,12 +7,12 @@ Partial Public Class insatu
     Private bom As Boolean
     Private bon As String
 
-    Private bqk As Object
-    Private bql As Object
-    Private brg As Object
-    Private brh As Object
+    Private PlanFrameHalfWidth As Object
+    Private PlanFrameHalfHeight As Object
+    Private PlanExtentOverflow As Object
+    Private PlanScale As Object
     Private brj As Object
-    Private brk As Object
+    Private 縮小印刷Flg As Object
 
     '
     ' #################################################################################
@@ -47,15 +47,15 @@ Partial Public Class insatu
 
         '
         ' +++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
-        If bpu <= 5 Then
-            ' The title margin shrinks as bpu grows up to 5, then stays fixed. For example, bpu =
-            ' 3 gives 17, and any bpu above 5 gives 15.
-            ma.mh.PLeft = 20 - bpu
+        If PrintableOffsetX <= 5 Then
+            ' The title margin shrinks as PrintableOffsetX grows up to 5, then stays fixed. For example, PrintableOffsetX =
+            ' 3 gives 17, and any PrintableOffsetX above 5 gives 15.
+            ma.mh.PLeft = 20 - PrintableOffsetX
         Else
             ma.mh.PLeft = 15
         End If
-        If bpv <= 5 Then
-            ma.mh.PTop = 16 - bpv
+        If PrintableOffsetY <= 5 Then
+            ma.mh.PTop = 16 - PrintableOffsetY
         Else
             ma.mh.PTop = 11
         End If
@@ -133,8 +133,8 @@ Partial Public Class insatu
         textSize = g.MeasureString(btv, myFont, 4000, strFormat)
         ' Centres the title across 170 page units. For example, a width of 50 gives PLeft + 60.
         ef = ma.mh.PLeft + (170 - textSize.Width) / 2
-        ' In the brk = 1, brj = 2 layout the title moves 135 units below PTop.
-        If brk = 1 And brj = 2 Then
+        ' In the 縮小印刷Flg = 1, brj = 2 layout the title moves 135 units below PTop.
+        If 縮小印刷Flg = 1 And brj = 2 Then
             et = ma.mh.PTop + 135
         Else
             et = ma.mh.PTop
@@ -150,7 +150,7 @@ Partial Public Class insatu
             btv = ma.ml.sql()
             textSize = g.MeasureString(btv, myFont, 4000, strFormat)
             ef = ma.mh.PLeft + 140
-            If brk = 1 And brj = 2 Then
+            If 縮小印刷Flg = 1 And brj = 2 Then
                 ' In this layout the jump also passes over the bom block, so neither the date line
                 ' nor the name line is printed.
                 GoTo Skip_Name
@@ -167,7 +167,7 @@ Partial Public Class insatu
             ef = ma.mh.PLeft + 140
             ' In this layout et is not set here and keeps the title's value. That only happens
             ' when bol is False, since otherwise the jump above skips this block.
-            If brk = 1 And brj = 2 Then
+            If 縮小印刷Flg = 1 And brj = 2 Then
             Else
                 et = ma.mh.PTop + 2
             End If
@@ -175,69 +175,69 @@ Partial Public Class insatu
         End If
 
 Skip_Name:
-        brh = 1
+        PlanScale = 1
         ' When all four extents lie within ±9000, the frame is ±10000 wide at scale 1.
         If ma.mh.MaxWidthX1(1) > -9000 And ma.mh.MaxWidthX2(1) < 9000 And
                 ma.mh.MaxWidthY1(1) > -9000 And ma.mh.MaxWidthY2(1) < 9000 Then
-            bqk = 10000
-            bql = 10000
+            PlanFrameHalfWidth = 10000
+            PlanFrameHalfHeight = 10000
         Else
-            ' brg becomes the largest of the four Ґ results, each less 9000.
-            brg = NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.MaxWidthX1(1)}, Nothing, Nothing, Nothing) - 9000
-            If brg < NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.MaxWidthX2(1)}, Nothing, Nothing, Nothing) - 9000 Then
-                brg = NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.MaxWidthX2(1)}, Nothing, Nothing, Nothing) - 9000
+            ' PlanExtentOverflow becomes the largest of the four Ґ results, each less 9000.
+            PlanExtentOverflow = NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.MaxWidthX1(1)}, Nothing, Nothing, Nothing) - 9000
+            If PlanExtentOverflow < NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.MaxWidthX2(1)}, Nothing, Nothing, Nothing) - 9000 Then
+                PlanExtentOverflow = NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.MaxWidthX2(1)}, Nothing, Nothing, Nothing) - 9000
             End If
-            If brg < NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.MaxWidthY1(1)}, Nothing, Nothing, Nothing) - 9000 Then
-                brg = NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.MaxWidthY1(1)}, Nothing, Nothing, Nothing) - 9000
+            If PlanExtentOverflow < NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.MaxWidthY1(1)}, Nothing, Nothing, Nothing) - 9000 Then
+                PlanExtentOverflow = NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.MaxWidthY1(1)}, Nothing, Nothing, Nothing) - 9000
             End If
-            If brg < NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.MaxWidthY2(1)}, Nothing, Nothing, Nothing) - 9000 Then
-                brg = NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.MaxWidthY2(1)}, Nothing, Nothing, Nothing) - 9000
+            If PlanExtentOverflow < NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.MaxWidthY2(1)}, Nothing, Nothing, Nothing) - 9000 Then
+                PlanExtentOverflow = NewLateBinding.LateGet(Nothing, GetType(Math), ma.ml.Ґ(), New Object() {ma.mh.MaxWidthY2(1)}, Nothing, Nothing, Nothing) - 9000
             End If
 
-            ' Fix truncates, so the frame grows in steps of 1000. For example, brg = 2500 gives
-            ' 13000, and then brh = 10000 / 13000 ≈ 0.77, which keeps the printed width the same.
-            bqk = 10000 + Fix(brg / 1000) * 1000 + 1000
-            bql = 10000 + Fix(brg / 1000) * 1000 + 1000
-            brh = 10000 / bqk
+            ' Fix truncates, so the frame grows in steps of 1000. For example, PlanExtentOverflow = 2500 gives
+            ' 13000, and then PlanScale = 10000 / 13000 ≈ 0.77, which keeps the printed width the same.
+            PlanFrameHalfWidth = 10000 + Fix(PlanExtentOverflow / 1000) * 1000 + 1000
+            PlanFrameHalfHeight = 10000 + Fix(PlanExtentOverflow / 1000) * 1000 + 1000
+            PlanScale = 10000 / PlanFrameHalfWidth
         End If
         '
         ' +++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
-        If brk = 1 Then
-            brh = brh / 2
+        If 縮小印刷Flg = 1 Then
+            PlanScale = PlanScale / 2
         End If
 
-        ' At brh = 1 the 20000-unit frame prints 170 units wide (20000 × 0.0085), the same width
-        ' the title is centred in. With brk = 1 it prints 85 units wide.
-        brh = brh * 0.0085
+        ' At PlanScale = 1 the 20000-unit frame prints 170 units wide (20000 × 0.0085), the same width
+        ' the title is centred in. With 縮小印刷Flg = 1 it prints 85 units wide.
+        PlanScale = PlanScale * 0.0085
         '
-        If bpu <= 5 Then
+        If PrintableOffsetX <= 5 Then
             ' These margins overwrite the title margins in ma.mh. Only PTop is used below.
-            ma.mh.PLeft = 5 - bpu
+            ma.mh.PLeft = 5 - PrintableOffsetX
         Else
             ma.mh.PLeft = 0
         End If
-        If bpv <= 5 Then
-            ma.mh.PTop = 5 - bpv
+        If PrintableOffsetY <= 5 Then
+            ma.mh.PTop = 5 - PrintableOffsetY
         Else
             ma.mh.PTop = 0
         End If
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             If brj = 1 Then
-                g.TranslateTransform(bps / 2, 50 + ma.mh.PTop)
+                g.TranslateTransform(PrintableWidth / 2, 50 + ma.mh.PTop)
             Else
-                g.TranslateTransform(bps / 2, 185 + ma.mh.PTop)
+                g.TranslateTransform(PrintableWidth / 2, 185 + ma.mh.PTop)
             End If
         Else
-            g.TranslateTransform(bps / 2, 85 + ma.mh.PTop)
+            g.TranslateTransform(PrintableWidth / 2, 85 + ma.mh.PTop)
         End If
         ' The negative Y scale makes model heights run upward from the origin.
-        g.ScaleTransform(brh, -brh)
+        g.ScaleTransform(PlanScale, -PlanScale)
         Threading.Thread.Sleep(100)
         Application.DoEvents()
 
         '
         ' +++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
-        lineVal(1) = bqk
+        lineVal(1) = PlanFrameHalfWidth
         lineVal(2) = 2000
         lineVal(3) = 7500
         p11.Dispose()
@@ -305,7 +305,7 @@ Skip_Name:
         ' - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - -
         btv = ma.ml.ouh()
         textSize = g.MeasureString(btv, myFont, 2000, strFormat)
-        ef = bqk + 100
+        ef = PlanFrameHalfWidth + 100
         et = -textSize.Height / 2
         g.DrawString(btv, myFont, mySolidBrush, ef, et)
         '
@@ -314,25 +314,25 @@ Skip_Name:
         mySolidBrush = New SolidBrush(Color.Black)
         btv = ma.ml.oui()
         textSize = g.MeasureString(btv, myFont, 2000, strFormat)
-        ef = bqk + 100
+        ef = PlanFrameHalfWidth + 100
         et = -500 - textSize.Height / 2
         g.DrawString(btv, myFont, mySolidBrush, ef, et)
         '
         If ma.mh.Kaidate = 0 Then
             btv = ma.ml.sqj()
             textSize = g.MeasureString(btv, myFont, 2000, strFormat)
-            ef = bqk + 100
+            ef = PlanFrameHalfWidth + 100
             et = -3300 - textSize.Height / 2
             g.DrawString(btv, myFont, mySolidBrush, ef, et)
         ElseIf ma.mh.Kaidate = 1 Then
             btv = ma.ml.ouk()
             textSize = g.MeasureString(btv, myFont, 2000, strFormat)
-            ef = bqk + 100
+            ef = PlanFrameHalfWidth + 100
             et = -3300 - textSize.Height / 2
             g.DrawString(btv, myFont, mySolidBrush, ef, et)
             btv = ma.ml.sqj()
             textSize = g.MeasureString(btv, myFont, 2000, strFormat)
-            ef = bqk + 100
+            ef = PlanFrameHalfWidth + 100
             et = -6300 - textSize.Height / 2
             g.DrawString(btv, myFont, mySolidBrush, ef, et)
         End If
@@ -356,11 +356,11 @@ Skip_Name:
         labelFlag = 1
         gridNo = 1
         Do
-            ' When GRID is 0 or not numeric, gridPos stays 0 and never passes bqk. In that case
+            ' When GRID is 0 or not numeric, gridPos stays 0 and never passes PlanFrameHalfWidth. In that case
             ' only the gridNo > 100 limit ends the loop.
             gridPos = Int(gridNo * Val(ma.mh.GRID))
 
-            If gridPos > bqk Then
+            If gridPos > PlanFrameHalfWidth Then
                 Exit Do
             End If
             If labelFlag = 0 Then

@@ -16,16 +16,16 @@ Partial Public Class insatu
         Dim sf As StringFormat = New StringFormat()
         ' All coordinates below are in millimetres.
         g.PageUnit = GraphicsUnit.Millimeter
-        ' Offsets of 5 or less narrow the margin, so bpu=3 gives PLeft 17. Anything above 5 is
+        ' Offsets of 5 or less narrow the margin, so PrintableOffsetX=3 gives PLeft 17. Anything above 5 is
         ' fixed at 15. Negative values widen it.
-        If bpu <= 5 Then
-            ma.mh.PLeft = 20 - bpu
+        If PrintableOffsetX <= 5 Then
+            ma.mh.PLeft = 20 - PrintableOffsetX
         Else
             ma.mh.PLeft = 15
         End If
-        ' bpv=2 gives PTop 14. Anything above 5 is fixed at 11.
-        If bpv <= 5 Then
-            ma.mh.PTop = 16 - bpv
+        ' PrintableOffsetY=2 gives PTop 14. Anything above 5 is fixed at 11.
+        If PrintableOffsetY <= 5 Then
+            ma.mh.PTop = 16 - PrintableOffsetY
         Else
             ma.mh.PTop = 11
         End If
@@ -63,9 +63,9 @@ Partial Public Class insatu
         fnt = New Font(ma.mh.InsatuFont, S, FontStyle.Regular)
 
         S1 = ma.mh.PLeft
-        ' When bto is 1.4, the header rows sit 5 mm lower. In both layouts the rows are 3 mm
+        ' When YousiBairitu is 1.4, the header rows sit 5 mm lower. In both layouts the rows are 3 mm
         ' apart.
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             S2 = ma.mh.PTop - 5
         Else
             S2 = ma.mh.PTop - 10
@@ -73,7 +73,7 @@ Partial Public Class insatu
         g.DrawString(btv, fnt, Brushes.Black, S1, S2)
         btv = ma.mh.Komoku(0)
         S1 = ma.mh.PLeft
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             S2 = ma.mh.PTop - 2
         Else
             S2 = ma.mh.PTop - 7
@@ -83,7 +83,7 @@ Partial Public Class insatu
             If ma.mh.Komoku(7) <> "" Then
                 btv = ma.ml.sne() & ma.mh.Komoku(7)
                 S1 = ma.mh.PLeft
-                If bto = 1.4 Then
+                If YousiBairitu = 1.4 Then
                     S2 = ma.mh.PTop + 1
                 Else
                     S2 = ma.mh.PTop - 4
@@ -94,13 +94,13 @@ Partial Public Class insatu
                 btv = ma.ml.snf() & ma.mh.Komoku(4)
                 ' If Komoku(7) was not printed, Komoku(4) moves up into its row.
                 If ma.mh.Komoku(7) <> "" Then
-                    If bto = 1.4 Then
+                    If YousiBairitu = 1.4 Then
                         S2 = ma.mh.PTop + 4
                     Else
                         S2 = ma.mh.PTop - 1
                     End If
                 Else
-                    If bto = 1.4 Then
+                    If YousiBairitu = 1.4 Then
                         S2 = ma.mh.PTop + 1
                     Else
                         S2 = ma.mh.PTop - 4
@@ -110,7 +110,7 @@ Partial Public Class insatu
                 g.DrawString(btv, fnt, Brushes.Black, S1, S2)
             End If
         End If
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             S = 72
             fnt.Dispose()
             fnt = New Font(ma.ml.Ό(), S, FontStyle.Bold)
@@ -165,34 +165,34 @@ Partial Public Class insatu
         fnt.Dispose()
         fnt = New Font(ma.mh.InsatuFont, S, FontStyle.Regular)
         If Checkページ印刷.Checked = True Then
-            If bpj = 31 And Check平面図.Checked = True And bth(1) > 0 And bth(1) > btg Then
+            If bpj = 31 And Check平面図.Checked = True And SectionStartPage(1) > 0 And SectionStartPage(1) > RunningPageNo Then
                 '計算モード　平面図
-                btv = ma.ml.nsy() & bth(1)
-                btg = bth(1)
-            ElseIf bpj = 32 And Check金物一覧表.Checked = True And Check平面図金物.Checked = True And bth(30) + 1 > 0 And bth(30) + 1 > btg Then
+                btv = ma.ml.nsy() & SectionStartPage(1)
+                RunningPageNo = SectionStartPage(1)
+            ElseIf bpj = 32 And Check金物一覧表.Checked = True And Check平面図金物.Checked = True And SectionStartPage(30) + 1 > 0 And SectionStartPage(30) + 1 > RunningPageNo Then
                 '計算モード　金物一覧表
-                btv = ma.ml.nsy() & bth(30) + 1
-                btg = bth(30) + 1
-            ElseIf bpj = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked = True And bth(30) + 1 > 0 And bth(30) + 1 > btg Then
+                btv = ma.ml.nsy() & SectionStartPage(30) + 1
+                RunningPageNo = SectionStartPage(30) + 1
+            ElseIf bpj = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked = True And SectionStartPage(30) + 1 > 0 And SectionStartPage(30) + 1 > RunningPageNo Then
                 '計算モード　金物一覧表
-                btv = ma.ml.nsy() & bth(30) + 1
-                btg = bth(30) + 1
+                btv = ma.ml.nsy() & SectionStartPage(30) + 1
+                RunningPageNo = SectionStartPage(30) + 1
             ElseIf Check表紙.Checked = True Then '表紙印刷対応
-                btv = ma.ml.nsy() & btg
+                btv = ma.ml.nsy() & RunningPageNo
             ElseIf Fix(Val(Text印刷開始番号.Text)) <= 0 Then
-                btv = ma.ml.nsy() & btg
+                btv = ma.ml.nsy() & RunningPageNo
             Else
                 ' The counter is shifted by the start number. With start 10, the first page
-                ' (btg=1) prints 10. A start that is empty, non-numeric or 0 or less prints the
+                ' (RunningPageNo=1) prints 10. A start that is empty, non-numeric or 0 or less prints the
                 ' raw counter.
-                btv = ma.ml.nsy() & btg + Fix(Val(Text印刷開始番号.Text)) - 1
+                btv = ma.ml.nsy() & RunningPageNo + Fix(Val(Text印刷開始番号.Text)) - 1
             End If
             ' The counter advances on every numbered page, including after a jump.
-            btg += 1
+            RunningPageNo += 1
             If Check頁印刷中央下.Checked = True Then
                 btv += ma.ml.nsz()
                 sz = g.MeasureString(btv, fnt, 1000, sf)
-                If bto = 1 Then
+                If YousiBairitu = 1 Then
                     S1 = ma.mh.PLeft + 90 - sz.Width / 2
                 Else
                     S1 = ma.mh.PLeft + 180 - sz.Width / 2
@@ -202,7 +202,7 @@ Partial Public Class insatu
                 g.DrawString(btv, fnt, Brushes.Black, S1, S2)
             Else
                 sz = g.MeasureString(btv, fnt, 1000, sf)
-                If bto = 1 Then
+                If YousiBairitu = 1 Then
                     ' The number is right-aligned, ending at PLeft+175 (or +385 for the other
                     ' layout).
                     S1 = ma.mh.PLeft + 175 - sz.Width

@@ -24,14 +24,14 @@ Partial Public Class insatu
         ReDim pos(4)
 
         ' The title uses these margins; they are reset further down before the origin is placed.
-        If bpu <= 5 Then
-            ma.mh.PLeft = 20 - bpu
+        If PrintableOffsetX <= 5 Then
+            ma.mh.PLeft = 20 - PrintableOffsetX
         Else
             ma.mh.PLeft = 15
         End If
 
-        If bpv <= 5 Then
-            ma.mh.PTop = 16 - bpv
+        If PrintableOffsetY <= 5 Then
+            ma.mh.PTop = 16 - PrintableOffsetY
         Else
             ma.mh.PTop = 11
         End If
@@ -43,8 +43,8 @@ Partial Public Class insatu
         ' Centres the title across a width of 170.
         tx = ma.mh.PLeft + Math.Round(((170 - sz.Width) / 2), 0)
         ' Moves the title down by 135, the same distance between the two origin positions used
-        ' when brk = 1.
-        If brk = 1 And brj = 2 Then
+        ' when 縮小印刷Flg = 1.
+        If 縮小印刷Flg = 1 And brj = 2 Then
             ty = ma.mh.PTop + 135
         Else
             ty = ma.mh.PTop
@@ -52,66 +52,66 @@ Partial Public Class insatu
         grp.DrawString(btv, fnt, Brushes.Black, tx, ty)
 
 
-        brh = 1  '倍率
+        PlanScale = 1  '倍率
 
         ' When every extent stays within ±9000, the half-width is 10000 at scale 1. Otherwise the
         ' largest overflow past 9000 is rounded down to whole thousands and 1000 is added. For
-        ' example, an extent of 11500 gives brg 2500, bqk 13000 and brh 10000/13000, about 0.77.
+        ' example, an extent of 11500 gives PlanExtentOverflow 2500, PlanFrameHalfWidth 13000 and PlanScale 10000/13000, about 0.77.
         If ma.mh.MaxWidthX1(1) > -9000 And ma.mh.MaxWidthX2(1) < 9000 And ma.mh.MaxWidthY1(1) > -9000 And ma.mh.MaxWidthY2(1) < 9000 Then     '3:1 / 2 ################ 対応 (2)
 
-            bqk = 10000 : bql = 10000
+            PlanFrameHalfWidth = 10000 : PlanFrameHalfHeight = 10000
 
         Else    '3:1 / 2 ################ 対応 (2)
 
-            brg = Math.Abs(ma.mh.MaxWidthX1(1)) - 9000
-            If brg < Math.Abs(ma.mh.MaxWidthX2(1)) - 9000 Then brg = Math.Abs(ma.mh.MaxWidthX2(1)) - 9000
-            If brg < Math.Abs(ma.mh.MaxWidthY1(1)) - 9000 Then brg = Math.Abs(ma.mh.MaxWidthY1(1)) - 9000
-            If brg < Math.Abs(ma.mh.MaxWidthY2(1)) - 9000 Then brg = Math.Abs(ma.mh.MaxWidthY2(1)) - 9000
+            PlanExtentOverflow = Math.Abs(ma.mh.MaxWidthX1(1)) - 9000
+            If PlanExtentOverflow < Math.Abs(ma.mh.MaxWidthX2(1)) - 9000 Then PlanExtentOverflow = Math.Abs(ma.mh.MaxWidthX2(1)) - 9000
+            If PlanExtentOverflow < Math.Abs(ma.mh.MaxWidthY1(1)) - 9000 Then PlanExtentOverflow = Math.Abs(ma.mh.MaxWidthY1(1)) - 9000
+            If PlanExtentOverflow < Math.Abs(ma.mh.MaxWidthY2(1)) - 9000 Then PlanExtentOverflow = Math.Abs(ma.mh.MaxWidthY2(1)) - 9000
 
-            bqk = (1000 * 10) + (Fix(brg / 1000) * 1000) + 1000
-            bql = (1000 * 10) + (Fix(brg / 1000) * 1000) + 1000
-            brh = 10 * 1000 / bqk
+            PlanFrameHalfWidth = (1000 * 10) + (Fix(PlanExtentOverflow / 1000) * 1000) + 1000
+            PlanFrameHalfHeight = (1000 * 10) + (Fix(PlanExtentOverflow / 1000) * 1000) + 1000
+            PlanScale = 10 * 1000 / PlanFrameHalfWidth
 
         End If
 
-        ' With brk = 1 the drawing is half size; the origin is then placed at 50 or 185 depending
+        ' With 縮小印刷Flg = 1 the drawing is half size; the origin is then placed at 50 or 185 depending
         ' on brj.
-        If brk = 1 Then brh = brh / 2
-        ' This converts drawing units to page units, so a half-width of 10000 at brh 1 spans 85.
-        brh = brh * 0.0085
+        If 縮小印刷Flg = 1 Then PlanScale = PlanScale / 2
+        ' This converts drawing units to page units, so a half-width of 10000 at PlanScale 1 spans 85.
+        PlanScale = PlanScale * 0.0085
 
-        If bpu <= 5 Then
-            ma.mh.PLeft = 5 - bpu
+        If PrintableOffsetX <= 5 Then
+            ma.mh.PLeft = 5 - PrintableOffsetX
         Else
             ma.mh.PLeft = 0
         End If
 
-        If bpv <= 5 Then
-            ma.mh.PTop = 5 - bpv
+        If PrintableOffsetY <= 5 Then
+            ma.mh.PTop = 5 - PrintableOffsetY
         Else
             ma.mh.PTop = 0
         End If
 
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             If brj = 1 Then
-                grp.TranslateTransform(bps / 2, 50 + ma.mh.PTop)         '原点の位置転換
+                grp.TranslateTransform(PrintableWidth / 2, 50 + ma.mh.PTop)         '原点の位置転換
             Else
-                grp.TranslateTransform(bps / 2, 185 + ma.mh.PTop)         '原点の位置転換
+                grp.TranslateTransform(PrintableWidth / 2, 185 + ma.mh.PTop)         '原点の位置転換
             End If
 
         Else
-            grp.TranslateTransform(bps / 2, 85 + ma.mh.PTop)         '原点の位置転換
+            grp.TranslateTransform(PrintableWidth / 2, 85 + ma.mh.PTop)         '原点の位置転換
         End If
 
         ' Negative Y makes drawing Y point upward, so lines at 500 and 3300 sit above the centre
         ' line.
-        grp.ScaleTransform(brh, -brh)  '倍率設定  
+        grp.ScaleTransform(PlanScale, -PlanScale)  '倍率設定  
 
         System.Threading.Thread.Sleep(100)
         Application.DoEvents()
 
         '外枠
-        pos(1) = bqk : pos(2) = 2000 : pos(3) = 7500
+        pos(1) = PlanFrameHalfWidth : pos(2) = 2000 : pos(3) = 7500
 
         pn.Dispose()
         If Checkカラー印刷.Checked Then
@@ -175,7 +175,7 @@ Partial Public Class insatu
         btv = ma.ml.ouh   '"止　　裏"
         sz = grp.MeasureString(btv, fnt, 2000, sf)
         ' Side labels start 100 units to the right of the right frame edge.
-        tx = bqk + 100
+        tx = PlanFrameHalfWidth + 100
         ty = -sz.Height / 2
         grp.DrawString(btv, fnt, brs, tx, ty)
 
@@ -184,25 +184,25 @@ Partial Public Class insatu
 
         btv = ma.ml.oui   '"表　　面"
         sz = grp.MeasureString(btv, fnt, 2000, sf)
-        tx = bqk + 100
+        tx = PlanFrameHalfWidth + 100
         ty = -500 - sz.Height / 2
         grp.DrawString(btv, fnt, brs, tx, ty)
 
         If ma.mh.Kaidate = 0 Then
             btv = ma.ml.sqj   '"コンパネ" '"下棚"
             sz = grp.MeasureString(btv, fnt, 2000, sf)
-            tx = bqk + 100
+            tx = PlanFrameHalfWidth + 100
             ty = -3300 - sz.Height / 2
             grp.DrawString(btv, fnt, brs, tx, ty)
         ElseIf ma.mh.Kaidate = 1 Then
             btv = ma.ml.ouk   '"中棚"
             sz = grp.MeasureString(btv, fnt, 2000, sf)
-            tx = bqk + 100
+            tx = PlanFrameHalfWidth + 100
             ty = -3300 - sz.Height / 2
             grp.DrawString(btv, fnt, brs, tx, ty)
             btv = ma.ml.sqj   '"コンパネ" '"下棚"
             sz = grp.MeasureString(btv, fnt, 2000, sf)
-            tx = bqk + 100
+            tx = PlanFrameHalfWidth + 100
             ty = -6300 - sz.Height / 2
             grp.DrawString(btv, fnt, brs, tx, ty)
         End If
@@ -228,11 +228,11 @@ Partial Public Class insatu
         Dim sa1 As Single
 
         ' Only every second grid step is labelled, starting with the second step. With a GRID of
-        ' 910, labels appear at 1820, 3640 and so on until bqk is passed. If GRID is 0 or not
+        ' 910, labels appear at 1820, 3640 and so on until PlanFrameHalfWidth is passed. If GRID is 0 or not
         ' numeric, Val returns 0, so the loop runs all 100 steps at position 0.
         For za1 = 1 To 100
             sa1 = Int(za1 * Val(ma.mh.GRID))
-            If sa1 > bqk Then Exit For
+            If sa1 > PlanFrameHalfWidth Then Exit For
 
             If tsuusi = 0 Then
                 tsuusi = 1

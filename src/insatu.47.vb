@@ -4,7 +4,7 @@ Partial Public Class insatu
     ''' <summary>
     ''' Draws the bar table for the current wall check onto g, then a closing remark on the
     ''' correction factor. Columns are spaced by the scale bsw, and rows by the running cursor bqx,
-    ''' which is a field and stays advanced for the caller. brk = 1 halves every horizontal size and
+    ''' which is a field and stays advanced for the caller. 縮小印刷Flg = 1 halves every horizontal size and
     ''' uses smaller vertical steps.
     ''' </summary>
     Private Sub 軸組図部材描画(ByVal g As Graphics)
@@ -22,57 +22,57 @@ Partial Public Class insatu
         Dim ShomeiPrint2 As String = ""
         p.Width = 0.1
         ' The page origin is written to ma.mh.PLeft and ma.mh.PTop, so it is still set after this
-        ' routine. brj only moves the top (22 against 157) when brk = 1.
-        If brk = 1 Then
+        ' routine. brj only moves the top (22 against 157) when 縮小印刷Flg = 1.
+        If 縮小印刷Flg = 1 Then
             If brj = 1 Then
-                ' This works out to PLeft = 60 - min(bpu, 5). For example bpu = 3 gives 57, and
-                ' bpu = 9 gives 55, the same as bpu = 5. The same rule holds for every base value
+                ' This works out to PLeft = 60 - min(PrintableOffsetX, 5). For example PrintableOffsetX = 3 gives 57, and
+                ' PrintableOffsetX = 9 gives 55, the same as PrintableOffsetX = 5. The same rule holds for every base value
                 ' below.
-                If bpu <= 5 Then
-                    ma.mh.PLeft = 60 - bpu
+                If PrintableOffsetX <= 5 Then
+                    ma.mh.PLeft = 60 - PrintableOffsetX
                 Else
                     ma.mh.PLeft = 55
                 End If
-                If bpv <= 5 Then
-                    ma.mh.PTop = 22 - bpv
+                If PrintableOffsetY <= 5 Then
+                    ma.mh.PTop = 22 - PrintableOffsetY
                 Else
                     ma.mh.PTop = 17
                 End If
             Else
-                If bpu <= 5 Then
-                    ma.mh.PLeft = 60 - bpu
+                If PrintableOffsetX <= 5 Then
+                    ma.mh.PLeft = 60 - PrintableOffsetX
                 Else
                     ma.mh.PLeft = 55
                 End If
-                If bpv <= 5 Then
-                    ma.mh.PTop = 157 - bpv
+                If PrintableOffsetY <= 5 Then
+                    ma.mh.PTop = 157 - PrintableOffsetY
                 Else
                     ma.mh.PTop = 152
                 End If
             End If
         Else
-            If bpu <= 5 Then
-                ma.mh.PLeft = 20 - bpu
+            If PrintableOffsetX <= 5 Then
+                ma.mh.PLeft = 20 - PrintableOffsetX
             Else
                 ma.mh.PLeft = 15
             End If
-            If bpv <= 5 Then
-                ma.mh.PTop = 16 - bpv
+            If PrintableOffsetY <= 5 Then
+                ma.mh.PTop = 16 - PrintableOffsetY
             Else
                 ma.mh.PTop = 11
             End If
         End If
         ' bqx is the vertical centre of the row about to be drawn. Every step below only adds to
         ' it, so the order of the drawing blocks sets the order of the rows.
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             bqx = ma.mh.PTop + 53
         Else
             bqx = ma.mh.PTop + 110
         End If
         '図面サイズでKSCTの数値を制限する
 
-        If brk = 1 Then
-            ' With brk = 1 and ten or fewer entries, the table is half width: (25 + 15 * 10) * 1 /
+        If 縮小印刷Flg = 1 Then
+            ' With 縮小印刷Flg = 1 and ten or fewer entries, the table is half width: (25 + 15 * 10) * 1 /
             ' 2 = 87.5.
             If ma.mh.KenkokuSetugoCount < 11 Then
                 bsz = 10
@@ -81,8 +81,8 @@ Partial Public Class insatu
                 ' Beyond ten entries the table grows to full width, (25 + 15 * 25) * 0.875 / 2 =
                 ' 175. The left margin therefore drops back to the narrow 15 to 20 used by the
                 ' other layout.
-                If bpu <= 5 Then
-                    ma.mh.PLeft = 20 - bpu
+                If PrintableOffsetX <= 5 Then
+                    ma.mh.PLeft = 20 - PrintableOffsetX
                 Else
                     ma.mh.PLeft = 15
                 End If
@@ -136,7 +136,7 @@ Partial Public Class insatu
         ' the same two strings.
         ShomeiPrint2 = btv
         SZ = g.MeasureString(btv, DF, 3000, TT)
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             ZX1 = ma.mh.PLeft + 3 * bsw / 2
         Else
             ZX1 = ma.mh.PLeft + 3 * bsw
@@ -145,7 +145,7 @@ Partial Public Class insatu
         ' keeps short labels from wrapping.
         ZY1 = bqx - SZ.Height / 2
         g.DrawString(btv, DF, sb, ZX1, ZY1)
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             bqx = bqx + 2
         Else
             bqx = bqx + 4
@@ -154,15 +154,15 @@ Partial Public Class insatu
         ' down to the final bqx.
         bqy = bqx
         p.Width = 0.3
-        ' The rule length must match the table width worked out above: half of 175 only when brk =
+        ' The rule length must match the table width worked out above: half of 175 only when 縮小印刷Flg =
         ' 1 with ten or fewer entries.
-        If brk = 1 And ma.mh.KenkokuSetugoCount > 10 Then
+        If 縮小印刷Flg = 1 And ma.mh.KenkokuSetugoCount > 10 Then
             R(1) = ma.mh.PLeft
             R(2) = bqx
             R(3) = ma.mh.PLeft + 175
             R(4) = bqx
             g.DrawLine(p, R(1), R(2), R(3), R(4))
-        ElseIf brk = 1 And ma.mh.KenkokuSetugoCount <= 10 Then
+        ElseIf 縮小印刷Flg = 1 And ma.mh.KenkokuSetugoCount <= 10 Then
             R(1) = ma.mh.PLeft
             R(2) = bqx
             R(3) = ma.mh.PLeft + 175 / 2
@@ -179,14 +179,14 @@ Partial Public Class insatu
         ' Only the rule under the header and the outer frame use 0.3. The rules between rows go
         ' back to 0.1.
         p.Width = 0.1
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             bqx = bqx + 1.5
         Else
             bqx = bqx + 3
         End If
         btv = ma.ml.orq
         SZ = g.MeasureString(btv, DF, 3000, TT)
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             ZX1 = ma.mh.PLeft + 3 * bsw / 2
         Else
             ZX1 = ma.mh.PLeft + 3 * bsw
@@ -195,9 +195,9 @@ Partial Public Class insatu
         g.DrawString(btv, DF, sb, ZX1, ZY1)
         If ma.mh.KenkokuSetugoCount <> 0 Then
             POSX = 0
-            ' bqi entries are skipped. The column number is i - bqi, so the first printed entry
+            ' SplitTableColumnOffset entries are skipped. The column number is i - SplitTableColumnOffset, so the first printed entry
             ' lands in column 1.
-            For i = 1 + bqi To ma.mh.KenkokuSetugoCount
+            For i = 1 + SplitTableColumnOffset To ma.mh.KenkokuSetugoCount
                 ' In VB, And binds tighter than Or. This reads as: axis 1 without HariXWidth2, or
                 ' diagonal type 3, and in both cases equal XWidth2 ends.
                 If (ma.mh.JikuHyoji = 1 And ma.mh.HariXWidth2 = 0 Or ma.mh.JikuHyoji = 3 And ma.mh.NanameSinData(ma.mh.NTori, 0) = 3) And ma.mh.XWidth2(0) = ma.mh.XWidth2(1) Then
@@ -327,18 +327,18 @@ Partial Public Class insatu
                     POSX = 2
                 End If
                 SZ = g.MeasureString(btv, DF, 3000, TT)
-                If brk = 1 Then
-                    ' This centres the name in column k = i - bqi, which spans 25 + 15(k-1) to 25
+                If 縮小印刷Flg = 1 Then
+                    ' This centres the name in column k = i - SplitTableColumnOffset, which spans 25 + 15(k-1) to 25
                     ' + 15k, times bsw. For example bsw = 1 and k = 1 gives a centre at 32.5, so a
-                    ' name 10 wide starts at 27.5. With brk = 1 every term is halved.
-                    ZX1 = ma.mh.PLeft + 25 * bsw / 2 + (15 * (i - bqi)) * bsw / 2 - (SZ.Width + 15 * bsw / 2) / 2
+                    ' name 10 wide starts at 27.5. With 縮小印刷Flg = 1 every term is halved.
+                    ZX1 = ma.mh.PLeft + 25 * bsw / 2 + (15 * (i - SplitTableColumnOffset)) * bsw / 2 - (SZ.Width + 15 * bsw / 2) / 2
                 Else
-                    ZX1 = ma.mh.PLeft + 25 * bsw + (15 * (i - bqi)) * bsw - (SZ.Width + 15 * bsw) / 2
+                    ZX1 = ma.mh.PLeft + 25 * bsw + (15 * (i - SplitTableColumnOffset)) * bsw - (SZ.Width + 15 * bsw) / 2
                 End If
                 ZY1 = bqx - SZ.Height / 2
                 g.DrawString(btv, DF, sb, ZX1, ZY1)
 step1:
-                ' The mark ma.ml.kjb goes one row step above the name (6, or 3 when brk = 1). It
+                ' The mark ma.ml.kjb goes one row step above the name (6, or 3 when 縮小印刷Flg = 1). It
                 ' is decided by column 8, the same value printed in the fourth row.
                 If POSX = 1 Then
                     ' This is an exact comparison against 0.8, so only a value stored as exactly
@@ -346,11 +346,11 @@ step1:
                     If ma.mh.KenkokuSetugo1(i, 8) = 0.8 Then
                         btv = ma.ml.kjb
                         SZ = g.MeasureString(btv, DF, 3000, TT)
-                        If brk = 1 Then
-                            ZX1 = ma.mh.PLeft + 25 * bsw / 2 + (15 * (i - bqi)) * bsw / 2 - (SZ.Width + 15 * bsw / 2) / 2
+                        If 縮小印刷Flg = 1 Then
+                            ZX1 = ma.mh.PLeft + 25 * bsw / 2 + (15 * (i - SplitTableColumnOffset)) * bsw / 2 - (SZ.Width + 15 * bsw / 2) / 2
                             ZY1 = bqx - 3 - SZ.Height / 2
                         Else
-                            ZX1 = ma.mh.PLeft + 25 * bsw + (15 * (i - bqi)) * bsw - (SZ.Width + 15 * bsw) / 2
+                            ZX1 = ma.mh.PLeft + 25 * bsw + (15 * (i - SplitTableColumnOffset)) * bsw - (SZ.Width + 15 * bsw) / 2
                             ZY1 = bqx - 6 - SZ.Height / 2
                         End If
                         g.DrawString(btv, DF, sb, ZX1, ZY1)
@@ -359,11 +359,11 @@ step1:
                     If ma.mh.KenkokuSetugo2(i, 8) = 0.8 Then
                         btv = ma.ml.kjb
                         SZ = g.MeasureString(btv, DF, 3000, TT)
-                        If brk = 1 Then
-                            ZX1 = ma.mh.PLeft + 25 * bsw / 2 + (15 * (i - bqi)) * bsw / 2 - (SZ.Width + 15 * bsw / 2) / 2
+                        If 縮小印刷Flg = 1 Then
+                            ZX1 = ma.mh.PLeft + 25 * bsw / 2 + (15 * (i - SplitTableColumnOffset)) * bsw / 2 - (SZ.Width + 15 * bsw / 2) / 2
                             ZY1 = bqx - 3 - SZ.Height / 2
                         Else
-                            ZX1 = ma.mh.PLeft + 25 * bsw + (15 * (i - bqi)) * bsw - (SZ.Width + 15 * bsw) / 2
+                            ZX1 = ma.mh.PLeft + 25 * bsw + (15 * (i - SplitTableColumnOffset)) * bsw - (SZ.Width + 15 * bsw) / 2
                             ZY1 = bqx - 6 - SZ.Height / 2
                         End If
                         g.DrawString(btv, DF, sb, ZX1, ZY1)
@@ -371,14 +371,14 @@ step1:
                 End If
             Next
         End If
-        If brk = 1 And ma.mh.KenkokuSetugoCount > 10 Then
+        If 縮小印刷Flg = 1 And ma.mh.KenkokuSetugoCount > 10 Then
             bqx = bqx + 1
             R(1) = ma.mh.PLeft
             R(2) = bqx
             R(3) = ma.mh.PLeft + 175
             R(4) = bqx
             g.DrawLine(p, R(1), R(2), R(3), R(4))
-        ElseIf brk = 1 And ma.mh.KenkokuSetugoCount <= 10 Then
+        ElseIf 縮小印刷Flg = 1 And ma.mh.KenkokuSetugoCount <= 10 Then
             bqx = bqx + 1
             R(1) = ma.mh.PLeft
             R(2) = bqx
@@ -394,7 +394,7 @@ step1:
             g.DrawLine(p, R(1), R(2), R(3), R(4))
 
         End If
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             bqx = bqx + 1.5
         Else
             bqx = bqx + 3
@@ -407,7 +407,7 @@ step1:
             btv = ma.ml.ors
         End If
         SZ = g.MeasureString(btv, DF, 3000, TT)
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             ZX1 = ma.mh.PLeft + 3 * bsw / 2
         Else
             ZX1 = ma.mh.PLeft + 3 * bsw
@@ -417,7 +417,7 @@ step1:
         If ma.mh.KenkokuSetugoCount <> 0 Then
             ' Each value row repeats the same choice of source array as the header, so a column's
             ' values always come from the array its name came from.
-            For i = 1 + bqi To ma.mh.KenkokuSetugoCount
+            For i = 1 + SplitTableColumnOffset To ma.mh.KenkokuSetugoCount
                 If ma.mh.JikuHyoji = 1 And ma.mh.XWidth2(0) = ma.mh.XWidth2(1) And ma.mh.HariXWidth2 = 0 Then
                     ShomeiPrint1 = ma.mh.KenkokuSetugo1(i, 15)
                     If ShomeiPrint1 <> ma.ml.lnv Then Continue For
@@ -445,26 +445,26 @@ step1:
                     btv = Space(10 - Len(btv)) & btv
                 End If
                 SZ = g.MeasureString(btv, DF, 3000, TT)
-                If brk = 1 Then
+                If 縮小印刷Flg = 1 Then
                     ' The text is right-aligned to 3 * bsw inside the column's right edge. For
                     ' example bsw = 1 and k = 2 put the right edge at 22 + 30 = 52, where the
                     ' column ends at 55.
-                    ZX1 = ma.mh.PLeft + 22 * bsw / 2 + (15 * (i - bqi)) * bsw / 2 - SZ.Width
+                    ZX1 = ma.mh.PLeft + 22 * bsw / 2 + (15 * (i - SplitTableColumnOffset)) * bsw / 2 - SZ.Width
                 Else
-                    ZX1 = ma.mh.PLeft + 22 * bsw + (15 * (i - bqi)) * bsw - SZ.Width
+                    ZX1 = ma.mh.PLeft + 22 * bsw + (15 * (i - SplitTableColumnOffset)) * bsw - SZ.Width
                 End If
                 ZY1 = bqx - SZ.Height / 2
                 g.DrawString(btv, DF, sb, ZX1, ZY1)
             Next
         End If
-        If brk = 1 And ma.mh.KenkokuSetugoCount > 10 Then
+        If 縮小印刷Flg = 1 And ma.mh.KenkokuSetugoCount > 10 Then
             bqx = bqx + 1
             R(1) = ma.mh.PLeft
             R(2) = bqx
             R(3) = ma.mh.PLeft + 175
             R(4) = bqx
             g.DrawLine(p, R(1), R(2), R(3), R(4))
-        ElseIf brk = 1 And ma.mh.KenkokuSetugoCount <= 10 Then
+        ElseIf 縮小印刷Flg = 1 And ma.mh.KenkokuSetugoCount <= 10 Then
             bqx = bqx + 1
             R(1) = ma.mh.PLeft
             R(2) = bqx
@@ -479,14 +479,14 @@ step1:
             R(4) = bqx
             g.DrawLine(p, R(1), R(2), R(3), R(4))
         End If
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             bqx = bqx + 1.5
         Else
             bqx = bqx + 3
         End If
         btv = ma.ml.ort
         SZ = g.MeasureString(btv, DF, 3000, TT)
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             ZX1 = ma.mh.PLeft + 3 * bsw / 2
         Else
             ZX1 = ma.mh.PLeft + 3 * bsw
@@ -494,7 +494,7 @@ step1:
         ZY1 = bqx - SZ.Height / 2
         g.DrawString(btv, DF, sb, ZX1, ZY1)
         If ma.mh.KenkokuSetugoCount <> 0 Then
-            For i = 1 + bqi To ma.mh.KenkokuSetugoCount
+            For i = 1 + SplitTableColumnOffset To ma.mh.KenkokuSetugoCount
                 If ma.mh.JikuHyoji = 1 And ma.mh.XWidth2(0) = ma.mh.XWidth2(1) And ma.mh.HariXWidth2 = 0 Then
                     ShomeiPrint1 = ma.mh.KenkokuSetugo1(i, 15)
                     If ShomeiPrint1 <> ma.ml.lnv Then Continue For
@@ -520,23 +520,23 @@ step1:
                     btv = Space(10 - Len(btv)) & btv
                 End If
                 SZ = g.MeasureString(btv, DF, 3000, TT)
-                If brk = 1 Then
-                    ZX1 = ma.mh.PLeft + 22 * bsw / 2 + (15 * (i - bqi)) * bsw / 2 - SZ.Width
+                If 縮小印刷Flg = 1 Then
+                    ZX1 = ma.mh.PLeft + 22 * bsw / 2 + (15 * (i - SplitTableColumnOffset)) * bsw / 2 - SZ.Width
                 Else
-                    ZX1 = ma.mh.PLeft + 22 * bsw + (15 * (i - bqi)) * bsw - SZ.Width
+                    ZX1 = ma.mh.PLeft + 22 * bsw + (15 * (i - SplitTableColumnOffset)) * bsw - SZ.Width
                 End If
                 ZY1 = bqx - SZ.Height / 2
                 g.DrawString(btv, DF, sb, ZX1, ZY1)
             Next
         End If
-        If brk = 1 And ma.mh.KenkokuSetugoCount > 10 Then
+        If 縮小印刷Flg = 1 And ma.mh.KenkokuSetugoCount > 10 Then
             bqx = bqx + 1
             R(1) = ma.mh.PLeft
             R(2) = bqx
             R(3) = ma.mh.PLeft + 175
             R(4) = bqx
             g.DrawLine(p, R(1), R(2), R(3), R(4))
-        ElseIf brk = 1 And ma.mh.KenkokuSetugoCount <= 10 Then
+        ElseIf 縮小印刷Flg = 1 And ma.mh.KenkokuSetugoCount <= 10 Then
             bqx = bqx + 1
             R(1) = ma.mh.PLeft
             R(2) = bqx
@@ -551,7 +551,7 @@ step1:
             R(4) = bqx
             g.DrawLine(p, R(1), R(2), R(3), R(4))
         End If
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             bqx = bqx + 1.5
         Else
             bqx = bqx + 3
@@ -564,7 +564,7 @@ step1:
             btv = ma.ml.orv
         End If
         SZ = g.MeasureString(btv, DF, 3000, TT)
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             ZX1 = ma.mh.PLeft + 3 * bsw / 2
         Else
             ZX1 = ma.mh.PLeft + 3 * bsw
@@ -572,7 +572,7 @@ step1:
         ZY1 = bqx - SZ.Height / 2
         g.DrawString(btv, DF, sb, ZX1, ZY1)
         If ma.mh.KenkokuSetugoCount <> 0 Then
-            For i = 1 + bqi To ma.mh.KenkokuSetugoCount
+            For i = 1 + SplitTableColumnOffset To ma.mh.KenkokuSetugoCount
                 If ma.mh.JikuHyoji = 1 And ma.mh.XWidth2(0) = ma.mh.XWidth2(1) And ma.mh.HariXWidth2 = 0 Then
                     ShomeiPrint1 = ma.mh.KenkokuSetugo1(i, 15)
                     If ShomeiPrint1 <> ma.ml.lnv Then Continue For
@@ -598,23 +598,23 @@ step1:
                     btv = Space(10 - Len(btv)) & btv
                 End If
                 SZ = g.MeasureString(btv, DF, 3000, TT)
-                If brk = 1 Then
-                    ZX1 = ma.mh.PLeft + 22 * bsw / 2 + (15 * (i - bqi)) * bsw / 2 - SZ.Width
+                If 縮小印刷Flg = 1 Then
+                    ZX1 = ma.mh.PLeft + 22 * bsw / 2 + (15 * (i - SplitTableColumnOffset)) * bsw / 2 - SZ.Width
                 Else
-                    ZX1 = ma.mh.PLeft + 22 * bsw + (15 * (i - bqi)) * bsw - SZ.Width
+                    ZX1 = ma.mh.PLeft + 22 * bsw + (15 * (i - SplitTableColumnOffset)) * bsw - SZ.Width
                 End If
                 ZY1 = bqx - SZ.Height / 2
                 g.DrawString(btv, DF, sb, ZX1, ZY1)
             Next
         End If
-        If brk = 1 And ma.mh.KenkokuSetugoCount > 10 Then
+        If 縮小印刷Flg = 1 And ma.mh.KenkokuSetugoCount > 10 Then
             bqx = bqx + 1
             R(1) = ma.mh.PLeft
             R(2) = bqx
             R(3) = ma.mh.PLeft + 175
             R(4) = bqx
             g.DrawLine(p, R(1), R(2), R(3), R(4))
-        ElseIf brk = 1 And ma.mh.KenkokuSetugoCount <= 10 Then
+        ElseIf 縮小印刷Flg = 1 And ma.mh.KenkokuSetugoCount <= 10 Then
             bqx = bqx + 1
             R(1) = ma.mh.PLeft
             R(2) = bqx
@@ -629,7 +629,7 @@ step1:
             R(4) = bqx
             g.DrawLine(p, R(1), R(2), R(3), R(4))
         End If
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             bqx = bqx + 1.5
         Else
             bqx = bqx + 3
@@ -642,7 +642,7 @@ step1:
             btv = ma.ml.orx
         End If
         SZ = g.MeasureString(btv, DF, 3000, TT)
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             ZX1 = ma.mh.PLeft + 3 * bsw / 2
         Else
             ZX1 = ma.mh.PLeft + 3 * bsw
@@ -650,7 +650,7 @@ step1:
         ZY1 = bqx - SZ.Height / 2
         g.DrawString(btv, DF, sb, ZX1, ZY1)
         If ma.mh.KenkokuSetugoCount <> 0 Then
-            For i = 1 + bqi To ma.mh.KenkokuSetugoCount
+            For i = 1 + SplitTableColumnOffset To ma.mh.KenkokuSetugoCount
                 If ma.mh.JikuHyoji = 1 And ma.mh.XWidth2(0) = ma.mh.XWidth2(1) And ma.mh.HariXWidth2 = 0 Then
                     ShomeiPrint1 = ma.mh.KenkokuSetugo1(i, 15)
                     If ShomeiPrint1 <> ma.ml.lnv Then Continue For
@@ -676,23 +676,23 @@ step1:
                     btv = Space(10 - Len(btv)) & btv
                 End If
                 SZ = g.MeasureString(btv, DF, 3000, TT)
-                If brk = 1 Then
-                    ZX1 = ma.mh.PLeft + 22 * bsw / 2 + (15 * (i - bqi)) * bsw / 2 - SZ.Width
+                If 縮小印刷Flg = 1 Then
+                    ZX1 = ma.mh.PLeft + 22 * bsw / 2 + (15 * (i - SplitTableColumnOffset)) * bsw / 2 - SZ.Width
                 Else
-                    ZX1 = ma.mh.PLeft + 22 * bsw + (15 * (i - bqi)) * bsw - SZ.Width
+                    ZX1 = ma.mh.PLeft + 22 * bsw + (15 * (i - SplitTableColumnOffset)) * bsw - SZ.Width
                 End If
                 ZY1 = bqx - SZ.Height / 2
                 g.DrawString(btv, DF, sb, ZX1, ZY1)
             Next
         End If
-        If brk = 1 And ma.mh.KenkokuSetugoCount > 10 Then
+        If 縮小印刷Flg = 1 And ma.mh.KenkokuSetugoCount > 10 Then
             bqx = bqx + 1
             R(1) = ma.mh.PLeft
             R(2) = bqx
             R(3) = ma.mh.PLeft + 175
             R(4) = bqx
             g.DrawLine(p, R(1), R(2), R(3), R(4))
-        ElseIf brk = 1 And ma.mh.KenkokuSetugoCount <= 10 Then
+        ElseIf 縮小印刷Flg = 1 And ma.mh.KenkokuSetugoCount <= 10 Then
             bqx = bqx + 1
             R(1) = ma.mh.PLeft
             R(2) = bqx
@@ -707,7 +707,7 @@ step1:
             R(4) = bqx
             g.DrawLine(p, R(1), R(2), R(3), R(4))
         End If
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             bqx = bqx + 1.5
         Else
             bqx = bqx + 3
@@ -720,7 +720,7 @@ step1:
             btv = ma.ml.orz
         End If
         SZ = g.MeasureString(btv, DF, 3000, TT)
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             ZX1 = ma.mh.PLeft + 3 * bsw / 2
         Else
             ZX1 = ma.mh.PLeft + 3 * bsw
@@ -728,7 +728,7 @@ step1:
         ZY1 = bqx - SZ.Height / 2
         g.DrawString(btv, DF, sb, ZX1, ZY1)
         If ma.mh.KenkokuSetugoCount <> 0 Then
-            For i = 1 + bqi To ma.mh.KenkokuSetugoCount
+            For i = 1 + SplitTableColumnOffset To ma.mh.KenkokuSetugoCount
                 If ma.mh.JikuHyoji = 1 And ma.mh.XWidth2(0) = ma.mh.XWidth2(1) And ma.mh.HariXWidth2 = 0 Then
                     ShomeiPrint1 = ma.mh.KenkokuSetugo1(i, 15)
                     If ShomeiPrint1 <> ma.ml.lnv Then Continue For
@@ -754,23 +754,23 @@ step1:
                     btv = Space(10 - Len(btv)) & btv
                 End If
                 SZ = g.MeasureString(btv, DF, 3000, TT)
-                If brk = 1 Then
-                    ZX1 = ma.mh.PLeft + 22 * bsw / 2 + (15 * (i - bqi)) * bsw / 2 - SZ.Width
+                If 縮小印刷Flg = 1 Then
+                    ZX1 = ma.mh.PLeft + 22 * bsw / 2 + (15 * (i - SplitTableColumnOffset)) * bsw / 2 - SZ.Width
                 Else
-                    ZX1 = ma.mh.PLeft + 22 * bsw + (15 * (i - bqi)) * bsw - SZ.Width
+                    ZX1 = ma.mh.PLeft + 22 * bsw + (15 * (i - SplitTableColumnOffset)) * bsw - SZ.Width
                 End If
                 ZY1 = bqx - SZ.Height / 2
                 g.DrawString(btv, DF, sb, ZX1, ZY1)
             Next
         End If
-        If brk = 1 And ma.mh.KenkokuSetugoCount > 10 Then
+        If 縮小印刷Flg = 1 And ma.mh.KenkokuSetugoCount > 10 Then
             bqx = bqx + 1
             R(1) = ma.mh.PLeft
             R(2) = bqx
             R(3) = ma.mh.PLeft + 175
             R(4) = bqx
             g.DrawLine(p, R(1), R(2), R(3), R(4))
-        ElseIf brk = 1 And ma.mh.KenkokuSetugoCount <= 10 Then
+        ElseIf 縮小印刷Flg = 1 And ma.mh.KenkokuSetugoCount <= 10 Then
             bqx = bqx + 1
             R(1) = ma.mh.PLeft
             R(2) = bqx
@@ -785,14 +785,14 @@ step1:
             R(4) = bqx
             g.DrawLine(p, R(1), R(2), R(3), R(4))
         End If
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             bqx = bqx + 1.5
         Else
             bqx = bqx + 3
         End If
         btv = ma.ml.osa
         SZ = g.MeasureString(btv, DF, 3000, TT)
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             ZX1 = ma.mh.PLeft + 3 * bsw / 2
         Else
             ZX1 = ma.mh.PLeft + 3 * bsw
@@ -800,7 +800,7 @@ step1:
         ZY1 = bqx - SZ.Height / 2
         g.DrawString(btv, DF, sb, ZX1, ZY1)
         If ma.mh.KenkokuSetugoCount <> 0 Then
-            For i = 1 + bqi To ma.mh.KenkokuSetugoCount
+            For i = 1 + SplitTableColumnOffset To ma.mh.KenkokuSetugoCount
                 If ma.mh.JikuHyoji = 1 And ma.mh.XWidth2(0) = ma.mh.XWidth2(1) And ma.mh.HariXWidth2 = 0 Then
                     ShomeiPrint1 = ma.mh.KenkokuSetugo1(i, 15)
                     If ShomeiPrint1 <> ma.ml.lnv Then Continue For
@@ -828,10 +828,10 @@ step1:
                     btv = Space(10 - Len(btv)) & btv
                 End If
                 SZ = g.MeasureString(btv, DF, 3000, TT)
-                If brk = 1 Then
-                    ZX1 = ma.mh.PLeft + 22 * bsw / 2 + (15 * (i - bqi)) * bsw / 2 - SZ.Width
+                If 縮小印刷Flg = 1 Then
+                    ZX1 = ma.mh.PLeft + 22 * bsw / 2 + (15 * (i - SplitTableColumnOffset)) * bsw / 2 - SZ.Width
                 Else
-                    ZX1 = ma.mh.PLeft + 22 * bsw + (15 * (i - bqi)) * bsw - SZ.Width
+                    ZX1 = ma.mh.PLeft + 22 * bsw + (15 * (i - SplitTableColumnOffset)) * bsw - SZ.Width
                 End If
                 ZY1 = bqx - SZ.Height / 2
                 ' The width was measured with the full string, so dropping the last character
@@ -842,14 +842,14 @@ step1:
                 g.DrawString(btv, DF, sb, ZX1, ZY1)
             Next
         End If
-        If brk = 1 And ma.mh.KenkokuSetugoCount > 10 Then
+        If 縮小印刷Flg = 1 And ma.mh.KenkokuSetugoCount > 10 Then
             bqx = bqx + 1
             R(1) = ma.mh.PLeft
             R(2) = bqx
             R(3) = ma.mh.PLeft + 175
             R(4) = bqx
             g.DrawLine(p, R(1), R(2), R(3), R(4))
-        ElseIf brk = 1 And ma.mh.KenkokuSetugoCount <= 10 Then
+        ElseIf 縮小印刷Flg = 1 And ma.mh.KenkokuSetugoCount <= 10 Then
             bqx = bqx + 1
             R(1) = ma.mh.PLeft
             R(2) = bqx
@@ -864,7 +864,7 @@ step1:
             R(4) = bqx
             g.DrawLine(p, R(1), R(2), R(3), R(4))
         End If
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             bqx = bqx + 1.5
         Else
             bqx = bqx + 3
@@ -877,7 +877,7 @@ step1:
             btv = ma.ml.sqg
         End If
         SZ = g.MeasureString(btv, DF, 3000, TT)
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             ZX1 = ma.mh.PLeft + 3 * bsw / 2
         Else
             ZX1 = ma.mh.PLeft + 3 * bsw
@@ -885,7 +885,7 @@ step1:
         ZY1 = bqx - SZ.Height / 2
         g.DrawString(btv, DF, sb, ZX1, ZY1)
         If ma.mh.KenkokuSetugoCount <> 0 Then
-            For i = 1 + bqi To ma.mh.KenkokuSetugoCount
+            For i = 1 + SplitTableColumnOffset To ma.mh.KenkokuSetugoCount
                 If ma.mh.JikuHyoji = 1 And ma.mh.XWidth2(0) = ma.mh.XWidth2(1) And ma.mh.HariXWidth2 = 0 Then
                     ShomeiPrint1 = ma.mh.KenkokuSetugo1(i, 15)
                     If ShomeiPrint1 <> ma.ml.lnv Then Continue For
@@ -912,10 +912,10 @@ step1:
                     btv = Space(10 - Len(btv)) & btv
                 End If
                 SZ = g.MeasureString(btv, DF, 3000, TT)
-                If brk = 1 Then
-                    ZX1 = ma.mh.PLeft + 22 * bsw / 2 + (15 * (i - bqi)) * bsw / 2 - SZ.Width
+                If 縮小印刷Flg = 1 Then
+                    ZX1 = ma.mh.PLeft + 22 * bsw / 2 + (15 * (i - SplitTableColumnOffset)) * bsw / 2 - SZ.Width
                 Else
-                    ZX1 = ma.mh.PLeft + 22 * bsw + (15 * (i - bqi)) * bsw - SZ.Width
+                    ZX1 = ma.mh.PLeft + 22 * bsw + (15 * (i - SplitTableColumnOffset)) * bsw - SZ.Width
                 End If
                 ZY1 = bqx - SZ.Height / 2
                 g.DrawString(btv, DF, sb, ZX1, ZY1)
@@ -923,7 +923,7 @@ step1:
         End If
         ' This closes the table with a 0.3 bottom rule and right border, then draws 0.1 dividers
         ' from bqy down to the new bqx.
-        If brk = 1 And ma.mh.KenkokuSetugoCount > 10 Then
+        If 縮小印刷Flg = 1 And ma.mh.KenkokuSetugoCount > 10 Then
             p.Width = 0.3
             bqx = bqx + 1
             R(1) = ma.mh.PLeft
@@ -952,7 +952,7 @@ step1:
                 R(4) = bqx
                 g.DrawLine(p, R(1), R(2), R(3), R(4))
             Next
-        ElseIf brk = 1 And ma.mh.KenkokuSetugoCount <= 10 Then
+        ElseIf 縮小印刷Flg = 1 And ma.mh.KenkokuSetugoCount <= 10 Then
             p.Width = 0.3
             bqx = bqx + 1
             R(1) = ma.mh.PLeft
@@ -1018,7 +1018,7 @@ step1:
         p.Width = 0.1
         ' bqx advances before the footnote check, so the caller sees the same cursor whether the
         ' footnote prints or not.
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             bqx = bqx + 1.5
         Else
             bqx = bqx + 3
@@ -1040,7 +1040,7 @@ step1:
             End If
         End If
         SZ = g.MeasureString(btv, DF, 3000, TT)
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             ZX1 = ma.mh.PLeft + 3 * bsw / 2
         Else
             ZX1 = ma.mh.PLeft + 3 * bsw

@@ -20,18 +20,18 @@ Partial Public Class insatu
         ' and back.
         ai.Width = 0.1
 
-        ' brk = 1 is the A3 layout; it halves the font and every horizontal step. Vertical steps
+        ' 縮小印刷Flg = 1 is the A3 layout; it halves the font and every horizontal step. Vertical steps
         ' are not strictly halved: an A3 row takes 1.5 + 1 = 2.5 units against 3 + 3 = 6 in the
         ' default layout.
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             ag = 9 * bsw / 2
             ac.Dispose()
             ac = New Font(mh.InsatuFont, ag, FontStyle.Regular)
 
-            ' bpu of 5 or less gives a left margin of 60 - bpu, so bpu = 2 gives 58; above 5 the
+            ' PrintableOffsetX of 5 or less gives a left margin of 60 - PrintableOffsetX, so PrintableOffsetX = 2 gives 58; above 5 the
             ' margin is fixed at 55.
-            If bpu <= 5 Then
-                mh.PLeft = 60 - bpu
+            If PrintableOffsetX <= 5 Then
+                mh.PLeft = 60 - PrintableOffsetX
             Else
                 mh.PLeft = 55
             End If
@@ -39,8 +39,8 @@ Partial Public Class insatu
             ' With more than 10 joints the A3 table spans the full 175 width, so the wider margin
             ' set above is replaced by the default one.
             If mh.KenkokuSetugoCount > 10 Then
-                If bpu <= 5 Then
-                    mh.PLeft = 20 - bpu
+                If PrintableOffsetX <= 5 Then
+                    mh.PLeft = 20 - PrintableOffsetX
                 Else
                     mh.PLeft = 15
                 End If
@@ -49,8 +49,8 @@ Partial Public Class insatu
             ag = 9 * bsw
             ac.Dispose()
             ac = New Font(mh.InsatuFont, ag, FontStyle.Regular)
-            If bpu <= 5 Then
-                mh.PLeft = 20 - bpu
+            If PrintableOffsetX <= 5 Then
+                mh.PLeft = 20 - PrintableOffsetX
             Else
                 mh.PLeft = 15
             End If
@@ -61,7 +61,7 @@ Partial Public Class insatu
         ' A layout width of 3000 keeps labels on one line, and the measured height is used to
         ' centre the text vertically on bqx.
         am = aa.MeasureString(btv, ac, 3000, al)
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             aj = mh.PLeft + 3 * bsw / 2
         Else
             aj = mh.PLeft + 3 * bsw
@@ -70,15 +70,15 @@ Partial Public Class insatu
         ak = bqx - am.Height / 2
         aa.DrawString(btv, ac, ah, aj, ak)
         '軸線
-        If brk = 1 AndAlso mh.KenkokuSetugoCount > 10 Then
-            If bpu <= 5 Then
-                mh.PLeft = 20 - bpu
+        If 縮小印刷Flg = 1 AndAlso mh.KenkokuSetugoCount > 10 Then
+            If PrintableOffsetX <= 5 Then
+                mh.PLeft = 20 - PrintableOffsetX
             Else
                 mh.PLeft = 15
             End If
         End If
 
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             bqx = bqx + 2
         Else
             bqx = bqx + 4
@@ -91,13 +91,13 @@ Partial Public Class insatu
         ' every step, so 10 columns need 12.5 + 10 * 7.5 = 87.5, and only more than 10 joints
         ' widen the rule to 175. The rule lengths do not scale with bsw, while the column
         ' positions do.
-        If brk = 1 And mh.KenkokuSetugoCount > 10 Then
+        If 縮小印刷Flg = 1 And mh.KenkokuSetugoCount > 10 Then
             ab(1) = mh.PLeft
             ab(2) = bqx
             ab(3) = mh.PLeft + 175
             ab(4) = bqx
             aa.DrawLine(ai, ab(1), ab(2), ab(3), ab(4))      '軸線
-        ElseIf brk = 1 And mh.KenkokuSetugoCount <= 10 Then
+        ElseIf 縮小印刷Flg = 1 And mh.KenkokuSetugoCount <= 10 Then
             ab(1) = mh.PLeft
             ab(2) = bqx
             ab(3) = mh.PLeft + 87.5
@@ -113,7 +113,7 @@ Partial Public Class insatu
         End If
         ai.Width = 0.1
 
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             bqx = bqx + 1.5
         Else
             bqx = bqx + 3
@@ -122,7 +122,7 @@ Partial Public Class insatu
         '許容鉛直耐力v=
         btv = ml.orq
         am = aa.MeasureString(btv, ac, 3000, al)
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             aj = mh.PLeft + 3 * bsw / 2
         Else
             aj = mh.PLeft + 3 * bsw
@@ -130,11 +130,11 @@ Partial Public Class insatu
 
         ak = bqx - am.Height / 2
         aa.DrawString(btv, ac, ah, aj, ak)
-        ' The column index is ad - bqi, so the first joint after bqi lands in column 1. A joint
+        ' The column index is ad - SplitTableColumnOffset, so the first joint after SplitTableColumnOffset lands in column 1. A joint
         ' that fails the code check still keeps its column position, which leaves that column
         ' empty.
         If mh.KenkokuSetugoCount <> 0 Then
-            For ad = 1 + bqi To mh.KenkokuSetugoCount   '既設接合部シートの印刷
+            For ad = 1 + SplitTableColumnOffset To mh.KenkokuSetugoCount   '既設接合部シートの印刷
                 an = mh.KenkokuSetugo1(ad, 15)
                 ' Only joints whose column 15 equals ml.lnv are printed.
                 If an = ml.lnv Then '符号チェック
@@ -193,14 +193,14 @@ Partial Public Class insatu
 
                         End If
                         am = aa.MeasureString(btv, ac, 3000, al)
-                        If brk = 1 Then
-                            ' Centres the label in column k = ad - bqi, which spans 25*bsw +
+                        If 縮小印刷Flg = 1 Then
+                            ' Centres the label in column k = ad - SplitTableColumnOffset, which spans 25*bsw +
                             ' (k-1)*15*bsw to 25*bsw + k*15*bsw. With bsw = 1, k = 1 and a label
                             ' width of 6, aj = PLeft + 25 + 15 - 10.5 = PLeft + 29.5, which is the
                             ' column centre 32.5 minus half the width.
-                            aj = mh.PLeft + 25 * bsw / 2 + (ad - bqi) * 15 * bsw / 2 - (am.Width + 15 * bsw / 2) / 2
+                            aj = mh.PLeft + 25 * bsw / 2 + (ad - SplitTableColumnOffset) * 15 * bsw / 2 - (am.Width + 15 * bsw / 2) / 2
                         Else
-                            aj = mh.PLeft + 25 * bsw + (ad - bqi) * 15 * bsw - (am.Width + 15 * bsw) / 2
+                            aj = mh.PLeft + 25 * bsw + (ad - SplitTableColumnOffset) * 15 * bsw - (am.Width + 15 * bsw) / 2
                         End If
 
                         ak = bqx - am.Height / 2
@@ -212,11 +212,11 @@ Partial Public Class insatu
                     If mh.KenkokuSetugo1(ad, 8) = 0.8 Then
                         btv = ml.kjb
                         am = aa.MeasureString(btv, ac, 3000, al)
-                        If brk = 1 Then 'A3
-                            aj = mh.PLeft + 25 * bsw / 2 + (ad - bqi) * 15 * bsw / 2 - (am.Width + 15 * bsw / 2) / 2
+                        If 縮小印刷Flg = 1 Then 'A3
+                            aj = mh.PLeft + 25 * bsw / 2 + (ad - SplitTableColumnOffset) * 15 * bsw / 2 - (am.Width + 15 * bsw / 2) / 2
                             ak = bqx - 3 - am.Height / 2
                         Else
-                            aj = mh.PLeft + 25 * bsw + (ad - bqi) * 15 * bsw - (am.Width + 15 * bsw) / 2
+                            aj = mh.PLeft + 25 * bsw + (ad - SplitTableColumnOffset) * 15 * bsw - (am.Width + 15 * bsw) / 2
                             ak = bqx - 6 - am.Height / 2
                         End If
                         aa.DrawString(btv, ac, ah, aj, ak)
@@ -224,14 +224,14 @@ Partial Public Class insatu
                 End If
             Next
         End If
-        If brk = 1 And mh.KenkokuSetugoCount > 10 Then  '軸線
+        If 縮小印刷Flg = 1 And mh.KenkokuSetugoCount > 10 Then  '軸線
             bqx = bqx + 1
             ab(1) = mh.PLeft
             ab(2) = bqx
             ab(3) = mh.PLeft + 175
             ab(4) = bqx
             aa.DrawLine(ai, ab(1), ab(2), ab(3), ab(4))      '軸線
-        ElseIf brk = 1 And mh.KenkokuSetugoCount <= 10 Then  '軸線
+        ElseIf 縮小印刷Flg = 1 And mh.KenkokuSetugoCount <= 10 Then  '軸線
             bqx = bqx + 1
             ab(1) = mh.PLeft
             ab(2) = bqx
@@ -247,7 +247,7 @@ Partial Public Class insatu
             aa.DrawLine(ai, ab(1), ab(2), ab(3), ab(4))      '軸線
         End If
 
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             bqx = bqx + 1.5
         Else
             bqx = bqx + 3
@@ -256,7 +256,7 @@ Partial Public Class insatu
         'Nkノリのタテ方向対応長さ
         btv = ml.orr
         am = aa.MeasureString(btv, ac, 3000, al)
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             aj = mh.PLeft + 3 * bsw / 2
         Else
             aj = mh.PLeft + 3 * bsw
@@ -264,7 +264,7 @@ Partial Public Class insatu
         ak = bqx - am.Height / 2
         aa.DrawString(btv, ac, ah, aj, ak)
         If mh.KenkokuSetugoCount <> 0 Then
-            For ad = 1 + bqi To mh.KenkokuSetugoCount   '既設接合部シートの印刷
+            For ad = 1 + SplitTableColumnOffset To mh.KenkokuSetugoCount   '既設接合部シートの印刷
                 an = mh.KenkokuSetugo1(ad, 15)
                 If an = ml.lnv Then '符号チェック
                     ' Values are right-aligned: aj is the right edge minus the measured width, and
@@ -275,10 +275,10 @@ Partial Public Class insatu
                         btv = Space(10 - Len(btv)) & btv
                     End If
                     am = aa.MeasureString(btv, ac, 3000, al)
-                    If brk = 1 Then
-                        aj = mh.PLeft + 22 * bsw / 2 + (ad - bqi) * 15 * bsw / 2 - am.Width
+                    If 縮小印刷Flg = 1 Then
+                        aj = mh.PLeft + 22 * bsw / 2 + (ad - SplitTableColumnOffset) * 15 * bsw / 2 - am.Width
                     Else
-                        aj = mh.PLeft + 22 * bsw + (ad - bqi) * 15 * bsw - am.Width
+                        aj = mh.PLeft + 22 * bsw + (ad - SplitTableColumnOffset) * 15 * bsw - am.Width
                     End If
 
                     ak = bqx - am.Height / 2
@@ -286,14 +286,14 @@ Partial Public Class insatu
                 End If
             Next
         End If
-        If brk = 1 And mh.KenkokuSetugoCount > 10 Then  '軸線
+        If 縮小印刷Flg = 1 And mh.KenkokuSetugoCount > 10 Then  '軸線
             bqx = bqx + 1
             ab(1) = mh.PLeft
             ab(2) = bqx
             ab(3) = mh.PLeft + 175
             ab(4) = bqx
             aa.DrawLine(ai, ab(1), ab(2), ab(3), ab(4))      '軸線
-        ElseIf brk = 1 And mh.KenkokuSetugoCount <= 10 Then  '軸線
+        ElseIf 縮小印刷Flg = 1 And mh.KenkokuSetugoCount <= 10 Then  '軸線
             bqx = bqx + 1
             ab(1) = mh.PLeft
             ab(2) = bqx
@@ -309,7 +309,7 @@ Partial Public Class insatu
             aa.DrawLine(ai, ab(1), ab(2), ab(3), ab(4))      '軸線
         End If
 
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             bqx = bqx + 1.5
         Else
             bqx = bqx + 3
@@ -318,7 +318,7 @@ Partial Public Class insatu
         '斜め方向成分単位あたり検討用長さ
         btv = ml.ort
         am = aa.MeasureString(btv, ac, 3000, al)
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             aj = mh.PLeft + 3 * bsw / 2
         Else
             aj = mh.PLeft + 3 * bsw
@@ -327,7 +327,7 @@ Partial Public Class insatu
         ak = bqx - am.Height / 2
         aa.DrawString(btv, ac, ah, aj, ak)
         If mh.KenkokuSetugoCount <> 0 Then
-            For ad = 1 + bqi To mh.KenkokuSetugoCount   '既設接合部シートの印刷
+            For ad = 1 + SplitTableColumnOffset To mh.KenkokuSetugoCount   '既設接合部シートの印刷
                 an = mh.KenkokuSetugo1(ad, 15)
                 If an = ml.lnv Then '符号チェック
                     btv = Format(mh.KenkokuSetugo1(ad, 7), ml.kfa)
@@ -335,10 +335,10 @@ Partial Public Class insatu
                         btv = Space(10 - Len(btv)) & btv
                     End If
                     am = aa.MeasureString(btv, ac, 3000, al)
-                    If brk = 1 Then
-                        aj = mh.PLeft + 22 * bsw / 2 + (ad - bqi) * 15 * bsw / 2 - am.Width
+                    If 縮小印刷Flg = 1 Then
+                        aj = mh.PLeft + 22 * bsw / 2 + (ad - SplitTableColumnOffset) * 15 * bsw / 2 - am.Width
                     Else
-                        aj = mh.PLeft + 22 * bsw + (ad - bqi) * 15 * bsw - am.Width
+                        aj = mh.PLeft + 22 * bsw + (ad - SplitTableColumnOffset) * 15 * bsw - am.Width
                     End If
 
                     ak = bqx - am.Height / 2
@@ -346,14 +346,14 @@ Partial Public Class insatu
                 End If
             Next
         End If
-        If brk = 1 And mh.KenkokuSetugoCount > 10 Then  '軸線
+        If 縮小印刷Flg = 1 And mh.KenkokuSetugoCount > 10 Then  '軸線
             bqx = bqx + 1
             ab(1) = mh.PLeft
             ab(2) = bqx
             ab(3) = mh.PLeft + 175
             ab(4) = bqx
             aa.DrawLine(ai, ab(1), ab(2), ab(3), ab(4))      '軸線
-        ElseIf brk = 1 And mh.KenkokuSetugoCount <= 10 Then  '軸線
+        ElseIf 縮小印刷Flg = 1 And mh.KenkokuSetugoCount <= 10 Then  '軸線
             bqx = bqx + 1
             ab(1) = mh.PLeft
             ab(2) = bqx
@@ -370,7 +370,7 @@ Partial Public Class insatu
         End If
 
 
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             bqx = bqx + 1.5
         Else
             bqx = bqx + 3
@@ -379,7 +379,7 @@ Partial Public Class insatu
         'Nxノリ方向対応長さ
         btv = ml.oru
         am = aa.MeasureString(btv, ac, 3000, al)
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             aj = mh.PLeft + 3 * bsw / 2
         Else
             aj = mh.PLeft + 3 * bsw
@@ -388,7 +388,7 @@ Partial Public Class insatu
         ak = bqx - am.Height / 2
         aa.DrawString(btv, ac, ah, aj, ak)
         If mh.KenkokuSetugoCount <> 0 Then
-            For ad = 1 + bqi To mh.KenkokuSetugoCount   '既設接合部シートの印刷
+            For ad = 1 + SplitTableColumnOffset To mh.KenkokuSetugoCount   '既設接合部シートの印刷
                 an = mh.KenkokuSetugo1(ad, 15)
                 If an = ml.lnv Then '符号チェック
                     btv = Format(mh.KenkokuSetugo1(ad, 8), ml.kfa)
@@ -396,10 +396,10 @@ Partial Public Class insatu
                         btv = Space(10 - Len(btv)) & btv
                     End If
                     am = aa.MeasureString(btv, ac, 3000, al)
-                    If brk = 1 Then
-                        aj = mh.PLeft + 22 * bsw / 2 + (ad - bqi) * 15 * bsw / 2 - am.Width
+                    If 縮小印刷Flg = 1 Then
+                        aj = mh.PLeft + 22 * bsw / 2 + (ad - SplitTableColumnOffset) * 15 * bsw / 2 - am.Width
                     Else
-                        aj = mh.PLeft + 22 * bsw + (ad - bqi) * 15 * bsw - am.Width
+                        aj = mh.PLeft + 22 * bsw + (ad - SplitTableColumnOffset) * 15 * bsw - am.Width
                     End If
 
                     ak = bqx - am.Height / 2
@@ -407,14 +407,14 @@ Partial Public Class insatu
                 End If
             Next
         End If
-        If brk = 1 And mh.KenkokuSetugoCount > 10 Then  '軸線
+        If 縮小印刷Flg = 1 And mh.KenkokuSetugoCount > 10 Then  '軸線
             bqx = bqx + 1
             ab(1) = mh.PLeft
             ab(2) = bqx
             ab(3) = mh.PLeft + 175
             ab(4) = bqx
             aa.DrawLine(ai, ab(1), ab(2), ab(3), ab(4))      '軸線
-        ElseIf brk = 1 And mh.KenkokuSetugoCount <= 10 Then  '軸線
+        ElseIf 縮小印刷Flg = 1 And mh.KenkokuSetugoCount <= 10 Then  '軸線
             bqx = bqx + 1
             ab(1) = mh.PLeft
             ab(2) = bqx
@@ -429,7 +429,7 @@ Partial Public Class insatu
             ab(4) = bqx
             aa.DrawLine(ai, ab(1), ab(2), ab(3), ab(4))      '軸線
         End If
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             bqx = bqx + 1.5
         Else
             bqx = bqx + 3
@@ -438,7 +438,7 @@ Partial Public Class insatu
         'Nxノリ方向に対する負担割合
         btv = ml.orw
         am = aa.MeasureString(btv, ac, 3000, al)
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             aj = mh.PLeft + 3 * bsw / 2
         Else
             aj = mh.PLeft + 3 * bsw
@@ -447,7 +447,7 @@ Partial Public Class insatu
         ak = bqx - am.Height / 2
         aa.DrawString(btv, ac, ah, aj, ak)
         If mh.KenkokuSetugoCount <> 0 Then
-            For ad = 1 + bqi To mh.KenkokuSetugoCount   '既設接合部シートの印刷
+            For ad = 1 + SplitTableColumnOffset To mh.KenkokuSetugoCount   '既設接合部シートの印刷
                 an = mh.KenkokuSetugo1(ad, 15)
                 If an = ml.lnv Then '符号チェック
                     btv = Format(mh.KenkokuSetugo1(ad, 9), ml.kfa)
@@ -455,10 +455,10 @@ Partial Public Class insatu
                         btv = Space(10 - Len(btv)) & btv
                     End If
                     am = aa.MeasureString(btv, ac, 3000, al)
-                    If brk = 1 Then
-                        aj = mh.PLeft + 22 * bsw / 2 + (ad - bqi) * 15 * bsw / 2 - am.Width
+                    If 縮小印刷Flg = 1 Then
+                        aj = mh.PLeft + 22 * bsw / 2 + (ad - SplitTableColumnOffset) * 15 * bsw / 2 - am.Width
                     Else
-                        aj = mh.PLeft + 22 * bsw + (ad - bqi) * 15 * bsw - am.Width
+                        aj = mh.PLeft + 22 * bsw + (ad - SplitTableColumnOffset) * 15 * bsw - am.Width
                     End If
 
                     ak = bqx - am.Height / 2
@@ -466,14 +466,14 @@ Partial Public Class insatu
                 End If
             Next
         End If
-        If brk = 1 And mh.KenkokuSetugoCount > 10 Then  '軸線
+        If 縮小印刷Flg = 1 And mh.KenkokuSetugoCount > 10 Then  '軸線
             bqx = bqx + 1
             ab(1) = mh.PLeft
             ab(2) = bqx
             ab(3) = mh.PLeft + 175
             ab(4) = bqx
             aa.DrawLine(ai, ab(1), ab(2), ab(3), ab(4))      '軸線
-        ElseIf brk = 1 And mh.KenkokuSetugoCount <= 10 Then  '軸線
+        ElseIf 縮小印刷Flg = 1 And mh.KenkokuSetugoCount <= 10 Then  '軸線
             bqx = bqx + 1
             ab(1) = mh.PLeft
             ab(2) = bqx
@@ -489,7 +489,7 @@ Partial Public Class insatu
             aa.DrawLine(ai, ab(1), ab(2), ab(3), ab(4))      '軸線
         End If
 
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             bqx = bqx + 1.5
         Else
             bqx = bqx + 3
@@ -498,7 +498,7 @@ Partial Public Class insatu
         'Nxθノリ方向対応長さ
         btv = ml.ory
         am = aa.MeasureString(btv, ac, 3000, al)
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             aj = mh.PLeft + 3 * bsw / 2
         Else
             aj = mh.PLeft + 3 * bsw
@@ -507,7 +507,7 @@ Partial Public Class insatu
         ak = bqx - am.Height / 2
         aa.DrawString(btv, ac, ah, aj, ak)
         If mh.KenkokuSetugoCount <> 0 Then
-            For ad = 1 + bqi To mh.KenkokuSetugoCount   '既設接合部シートの印刷
+            For ad = 1 + SplitTableColumnOffset To mh.KenkokuSetugoCount   '既設接合部シートの印刷
                 an = mh.KenkokuSetugo1(ad, 15)
                 If an = ml.lnv Then '符号チェック
                     btv = Format(mh.KenkokuSetugo1(ad, 10), ml.kfa)
@@ -515,10 +515,10 @@ Partial Public Class insatu
                         btv = Space(10 - Len(btv)) & btv
                     End If
                     am = aa.MeasureString(btv, ac, 3000, al)
-                    If brk = 1 Then
-                        aj = mh.PLeft + 22 * bsw / 2 + (ad - bqi) * 15 * bsw / 2 - am.Width
+                    If 縮小印刷Flg = 1 Then
+                        aj = mh.PLeft + 22 * bsw / 2 + (ad - SplitTableColumnOffset) * 15 * bsw / 2 - am.Width
                     Else
-                        aj = mh.PLeft + 22 * bsw + (ad - bqi) * 15 * bsw - am.Width
+                        aj = mh.PLeft + 22 * bsw + (ad - SplitTableColumnOffset) * 15 * bsw - am.Width
                     End If
 
                     ak = bqx - am.Height / 2
@@ -526,14 +526,14 @@ Partial Public Class insatu
                 End If
             Next
         End If
-        If brk = 1 And mh.KenkokuSetugoCount > 10 Then  '軸線
+        If 縮小印刷Flg = 1 And mh.KenkokuSetugoCount > 10 Then  '軸線
             bqx = bqx + 1
             ab(1) = mh.PLeft
             ab(2) = bqx
             ab(3) = mh.PLeft + 175
             ab(4) = bqx
             aa.DrawLine(ai, ab(1), ab(2), ab(3), ab(4))      '軸線
-        ElseIf brk = 1 And mh.KenkokuSetugoCount <= 10 Then  '軸線
+        ElseIf 縮小印刷Flg = 1 And mh.KenkokuSetugoCount <= 10 Then  '軸線
             bqx = bqx + 1
             ab(1) = mh.PLeft
             ab(2) = bqx
@@ -549,7 +549,7 @@ Partial Public Class insatu
             aa.DrawLine(ai, ab(1), ab(2), ab(3), ab(4))      '軸線
         End If
 
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             bqx = bqx + 1.5
         Else
             bqx = bqx + 3
@@ -558,7 +558,7 @@ Partial Public Class insatu
         'Nzノリ方向２本使用時の負担割合
         btv = ml.osi
         am = aa.MeasureString(btv, ac, 3000, al)
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             aj = mh.PLeft + 3 * bsw / 2
         Else
             aj = mh.PLeft + 3 * bsw
@@ -567,7 +567,7 @@ Partial Public Class insatu
         ak = bqx - am.Height / 2
         aa.DrawString(btv, ac, ah, aj, ak)
         If mh.KenkokuSetugoCount <> 0 Then
-            For ad = 1 + bqi To mh.KenkokuSetugoCount   '既設接合部シートの印刷
+            For ad = 1 + SplitTableColumnOffset To mh.KenkokuSetugoCount   '既設接合部シートの印刷
                 an = mh.KenkokuSetugo1(ad, 15)
                 If an = ml.lnv Then '符号チェック
                     btv = Format(mh.KenkokuSetugo1(ad, 11), ml.kfa)
@@ -575,10 +575,10 @@ Partial Public Class insatu
                         btv = Space(10 - Len(btv)) & btv
                     End If
                     am = aa.MeasureString(btv, ac, 3000, al)
-                    If brk = 1 Then
-                        aj = mh.PLeft + 22 * bsw / 2 + (ad - bqi) * 15 * bsw / 2 - am.Width
+                    If 縮小印刷Flg = 1 Then
+                        aj = mh.PLeft + 22 * bsw / 2 + (ad - SplitTableColumnOffset) * 15 * bsw / 2 - am.Width
                     Else
-                        aj = mh.PLeft + 22 * bsw + (ad - bqi) * 15 * bsw - am.Width
+                        aj = mh.PLeft + 22 * bsw + (ad - SplitTableColumnOffset) * 15 * bsw - am.Width
                     End If
 
                     ak = bqx - am.Height / 2
@@ -586,14 +586,14 @@ Partial Public Class insatu
                 End If
             Next
         End If
-        If brk = 1 And mh.KenkokuSetugoCount > 10 Then  '軸線
+        If 縮小印刷Flg = 1 And mh.KenkokuSetugoCount > 10 Then  '軸線
             bqx = bqx + 1
             ab(1) = mh.PLeft
             ab(2) = bqx
             ab(3) = mh.PLeft + 175
             ab(4) = bqx
             aa.DrawLine(ai, ab(1), ab(2), ab(3), ab(4))      '軸線
-        ElseIf brk = 1 And mh.KenkokuSetugoCount <= 10 Then  '軸線
+        ElseIf 縮小印刷Flg = 1 And mh.KenkokuSetugoCount <= 10 Then  '軸線
             bqx = bqx + 1
             ab(1) = mh.PLeft
             ab(2) = bqx
@@ -608,7 +608,7 @@ Partial Public Class insatu
             ab(4) = bqx
             aa.DrawLine(ai, ab(1), ab(2), ab(3), ab(4))      '軸線
         End If
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             bqx = bqx + 1.5
         Else
             bqx = bqx + 3
@@ -617,7 +617,7 @@ Partial Public Class insatu
         'Nzノリ方向には個数の半分を使用
         btv = ml.osa
         am = aa.MeasureString(btv, ac, 3000, al)
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             aj = mh.PLeft + 3 * bsw / 2
         Else
             aj = mh.PLeft + 3 * bsw
@@ -626,7 +626,7 @@ Partial Public Class insatu
         ak = bqx - am.Height / 2
         aa.DrawString(btv, ac, ah, aj, ak)
         If mh.KenkokuSetugoCount <> 0 Then
-            For ad = 1 + bqi To mh.KenkokuSetugoCount   '既設接合部シートの印刷
+            For ad = 1 + SplitTableColumnOffset To mh.KenkokuSetugoCount   '既設接合部シートの印刷
                 an = mh.KenkokuSetugo1(ad, 15)
                 If an = ml.lnv Then '符号チェック
                     ' The ml.luy suffix is part of the measured width; see the trim below.
@@ -635,10 +635,10 @@ Partial Public Class insatu
                         btv = Space(10 - Len(btv)) & btv
                     End If
                     am = aa.MeasureString(btv, ac, 3000, al)
-                    If brk = 1 Then
-                        aj = mh.PLeft + 22 * bsw / 2 + (ad - bqi) * 15 * bsw / 2 - am.Width
+                    If 縮小印刷Flg = 1 Then
+                        aj = mh.PLeft + 22 * bsw / 2 + (ad - SplitTableColumnOffset) * 15 * bsw / 2 - am.Width
                     Else
-                        aj = mh.PLeft + 22 * bsw + (ad - bqi) * 15 * bsw - am.Width
+                        aj = mh.PLeft + 22 * bsw + (ad - SplitTableColumnOffset) * 15 * bsw - am.Width
                     End If
 
                     ak = bqx - am.Height / 2
@@ -651,14 +651,14 @@ Partial Public Class insatu
                 End If
             Next
         End If
-        If brk = 1 And mh.KenkokuSetugoCount > 10 Then  '軸線
+        If 縮小印刷Flg = 1 And mh.KenkokuSetugoCount > 10 Then  '軸線
             bqx = bqx + 1
             ab(1) = mh.PLeft
             ab(2) = bqx
             ab(3) = mh.PLeft + 175
             ab(4) = bqx
             aa.DrawLine(ai, ab(1), ab(2), ab(3), ab(4))      '軸線
-        ElseIf brk = 1 And mh.KenkokuSetugoCount <= 10 Then  '軸線
+        ElseIf 縮小印刷Flg = 1 And mh.KenkokuSetugoCount <= 10 Then  '軸線
             bqx = bqx + 1
             ab(1) = mh.PLeft
             ab(2) = bqx
@@ -673,7 +673,7 @@ Partial Public Class insatu
             ab(4) = bqx
             aa.DrawLine(ai, ab(1), ab(2), ab(3), ab(4))      '軸線
         End If
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             bqx = bqx + 1.5
         Else
             bqx = bqx + 3
@@ -687,7 +687,7 @@ Partial Public Class insatu
         End If
 
         am = aa.MeasureString(btv, ac, 3000, al)
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             aj = mh.PLeft + 3 * bsw / 2
         Else
             aj = mh.PLeft + 3 * bsw
@@ -696,7 +696,7 @@ Partial Public Class insatu
         ak = bqx - am.Height / 2
         aa.DrawString(btv, ac, ah, aj, ak)
         If mh.KenkokuSetugoCount <> 0 Then
-            For ad = 1 + bqi To mh.KenkokuSetugoCount   '既設接合部シートの印刷
+            For ad = 1 + SplitTableColumnOffset To mh.KenkokuSetugoCount   '既設接合部シートの印刷
                 an = mh.KenkokuSetugo1(ad, 15)
                 If an = ml.lnv Then '符号チェック
                     ' Column 13 is printed as stored, with no Format applied.
@@ -705,10 +705,10 @@ Partial Public Class insatu
                         btv = Space(10 - Len(btv)) & btv
                     End If
                     am = aa.MeasureString(btv, ac, 3000, al)
-                    If brk = 1 Then
-                        aj = mh.PLeft + 22 * bsw / 2 + (ad - bqi) * 15 * bsw / 2 - am.Width
+                    If 縮小印刷Flg = 1 Then
+                        aj = mh.PLeft + 22 * bsw / 2 + (ad - SplitTableColumnOffset) * 15 * bsw / 2 - am.Width
                     Else
-                        aj = mh.PLeft + 22 * bsw + (ad - bqi) * 15 * bsw - am.Width
+                        aj = mh.PLeft + 22 * bsw + (ad - SplitTableColumnOffset) * 15 * bsw - am.Width
                     End If
 
                     ak = bqx - am.Height / 2
@@ -716,14 +716,14 @@ Partial Public Class insatu
                 End If
             Next
         End If
-        If brk = 1 And mh.KenkokuSetugoCount > 10 Then  '軸線
+        If 縮小印刷Flg = 1 And mh.KenkokuSetugoCount > 10 Then  '軸線
             bqx = bqx + 1
             ab(1) = mh.PLeft
             ab(2) = bqx
             ab(3) = mh.PLeft + 175
             ab(4) = bqx
             aa.DrawLine(ai, ab(1), ab(2), ab(3), ab(4))      '軸線
-        ElseIf brk = 1 And mh.KenkokuSetugoCount <= 10 Then  '軸線
+        ElseIf 縮小印刷Flg = 1 And mh.KenkokuSetugoCount <= 10 Then  '軸線
             bqx = bqx + 1
             ab(1) = mh.PLeft
             ab(2) = bqx
@@ -739,7 +739,7 @@ Partial Public Class insatu
             aa.DrawLine(ai, ab(1), ab(2), ab(3), ab(4))      '軸線
         End If
 
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             bqx = bqx + 1.5
         Else
             bqx = bqx + 3
@@ -748,7 +748,7 @@ Partial Public Class insatu
         'カナボルトの径
         btv = ml.osj
         am = aa.MeasureString(btv, ac, 3000, al)
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             aj = mh.PLeft + 3 * bsw / 2
         Else
             aj = mh.PLeft + 3 * bsw
@@ -757,7 +757,7 @@ Partial Public Class insatu
         ak = bqx - am.Height / 2
         aa.DrawString(btv, ac, ah, aj, ak)
         If mh.KenkokuSetugoCount <> 0 Then
-            For ad = 1 + bqi To mh.KenkokuSetugoCount   '既設接合部シートの印刷
+            For ad = 1 + SplitTableColumnOffset To mh.KenkokuSetugoCount   '既設接合部シートの印刷
                 an = mh.KenkokuSetugo1(ad, 15)
                 If an = ml.lnv Then '符号チェック
                     btv = mh.KenkokuSetugo1(ad, 14)
@@ -765,10 +765,10 @@ Partial Public Class insatu
                         btv = Space(10 - Len(btv)) & btv
                     End If
                     am = aa.MeasureString(btv, ac, 3000, al)
-                    If brk = 1 Then
-                        aj = mh.PLeft + 22 * bsw / 2 + (ad - bqi) * 15 * bsw / 2 - am.Width
+                    If 縮小印刷Flg = 1 Then
+                        aj = mh.PLeft + 22 * bsw / 2 + (ad - SplitTableColumnOffset) * 15 * bsw / 2 - am.Width
                     Else
-                        aj = mh.PLeft + 22 * bsw + (ad - bqi) * 15 * bsw - am.Width
+                        aj = mh.PLeft + 22 * bsw + (ad - SplitTableColumnOffset) * 15 * bsw - am.Width
                     End If
 
                     ak = bqx - am.Height / 2
@@ -776,14 +776,14 @@ Partial Public Class insatu
                 End If
             Next
         End If
-        If brk = 1 And mh.KenkokuSetugoCount > 10 Then  '軸線
+        If 縮小印刷Flg = 1 And mh.KenkokuSetugoCount > 10 Then  '軸線
             bqx = bqx + 1
             ab(1) = mh.PLeft
             ab(2) = bqx
             ab(3) = mh.PLeft + 175
             ab(4) = bqx
             aa.DrawLine(ai, ab(1), ab(2), ab(3), ab(4))      '軸線
-        ElseIf brk = 1 And mh.KenkokuSetugoCount <= 10 Then  '軸線
+        ElseIf 縮小印刷Flg = 1 And mh.KenkokuSetugoCount <= 10 Then  '軸線
             bqx = bqx + 1
             ab(1) = mh.PLeft
             ab(2) = bqx
@@ -801,7 +801,7 @@ Partial Public Class insatu
 
         End If
 
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             bqx = bqx + 1.5
         Else
             bqx = bqx + 3
@@ -810,7 +810,7 @@ Partial Public Class insatu
         'カナボルトの間隔
         btv = ml.osk
         am = aa.MeasureString(btv, ac, 3000, al)
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             ' This label starts at 1*bsw, which is 2*bsw left of the other row labels.
             aj = mh.PLeft + 1 * bsw / 2
         Else
@@ -820,7 +820,7 @@ Partial Public Class insatu
         ak = bqx - am.Height / 2
         aa.DrawString(btv, ac, ah, aj, ak)
         If mh.KenkokuSetugoCount <> 0 Then
-            For ad = 1 + bqi To mh.KenkokuSetugoCount   '既設接合部シートの印刷
+            For ad = 1 + SplitTableColumnOffset To mh.KenkokuSetugoCount   '既設接合部シートの印刷
                 ' The spacing row needs the code check to pass in both KenkokuSetugo2 and
                 ' KenkokuSetugo1.
                 ao = mh.KenkokuSetugo2(ad, 15)
@@ -856,10 +856,10 @@ Partial Public Class insatu
                             btv = Space(10 - Len(btv)) & btv
                         End If
                         am = aa.MeasureString(btv, ac, 3000, al)
-                        If brk = 1 Then
-                            aj = mh.PLeft + 22 * bsw / 2 + (ad - bqi) * 15 * bsw / 2 - am.Width
+                        If 縮小印刷Flg = 1 Then
+                            aj = mh.PLeft + 22 * bsw / 2 + (ad - SplitTableColumnOffset) * 15 * bsw / 2 - am.Width
                         Else
-                            aj = mh.PLeft + 22 * bsw + (ad - bqi) * 15 * bsw - am.Width
+                            aj = mh.PLeft + 22 * bsw + (ad - SplitTableColumnOffset) * 15 * bsw - am.Width
                         End If
 
                         ak = bqx - am.Height / 2
@@ -870,7 +870,7 @@ Partial Public Class insatu
         End If
         ' Closing frame: a thick bottom rule and right border, then thin dividers at 25*bsw/2 and
         ' every 15*bsw/2 after it, bsz - 1 of them after the first.
-        If brk = 1 And mh.KenkokuSetugoCount > 10 Then  '軸線
+        If 縮小印刷Flg = 1 And mh.KenkokuSetugoCount > 10 Then  '軸線
             ai.Width = 0.3
             bqx = bqx + 1
             ab(1) = mh.PLeft
@@ -898,7 +898,7 @@ Partial Public Class insatu
                 ab(4) = bqx
                 aa.DrawLine(ai, ab(1), ab(2), ab(3), ab(4))      'Y2
             Next ad
-        ElseIf brk = 1 And mh.KenkokuSetugoCount <= 10 Then  '軸線
+        ElseIf 縮小印刷Flg = 1 And mh.KenkokuSetugoCount <= 10 Then  '軸線
             ai.Width = 0.3
             bqx = bqx + 1
             ab(1) = mh.PLeft
@@ -963,7 +963,7 @@ Partial Public Class insatu
         ab(4) = bqx
         aa.DrawLine(ai, ab(1), ab(2), ab(3), ab(4))      'X
         ai.Width = 0.1
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             bqx = bqx + 1.5
         Else
             bqx = bqx + 3
@@ -977,7 +977,7 @@ Partial Public Class insatu
             '日本建築学会数値表の脚注の印刷
             btv = ml.osg & Format(Val(mh.NchiHosei(1)), ml.kfa) & ml.osh
             am = aa.MeasureString(btv, ac, 3000, al)
-            If brk = 1 Then
+            If 縮小印刷Flg = 1 Then
                 aj = mh.PLeft + 3 * bsw / 2
             Else
                 aj = mh.PLeft + 3 * bsw

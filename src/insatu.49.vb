@@ -432,7 +432,7 @@ jmp002:
                     ' Centres the label on the axis X plus 30. For X 5000 and width 800, px = 5030
                     ' − 400 = 4630.
                     px = Int(Val(ma.mh.SinData(i, 1)) + 30 * 1) - sz.Width / 2
-                    py = 2 / brh
+                    py = 2 / PlanScale
 
                     g.DrawString(btv, fnt, br, px, py)
                 End If
@@ -479,7 +479,7 @@ jmp002:
                     sz = g.MeasureString(btv, fnt, 2000, sf)
                     ' Centres on the axis Y in column 2 plus 30, by the same rule as the X labels.
                     px = Int(Val(ma.mh.SinData(i, 2)) + 30 * 1) - sz.Width / 2
-                    py = 2 / brh
+                    py = 2 / PlanScale
 
                     g.DrawString(btv, fnt, br, px, py)
                 End If

@@ -246,8 +246,8 @@ Partial Public Class insatu
                     ' is not numeric. For example, a position of 4550 and a width of 600 give 4580
                     ' - 300 = 4280.
                     Sd1 = Int(Val(mh.SinData(i, 1)) + 30) - MSizeF.Width / 2
-                    ' This Y is in the flipped space, so it changes with brh.
-                    Sd2 = (2) / brh
+                    ' This Y is in the flipped space, so it changes with PlanScale.
+                    Sd2 = (2) / PlanScale
                     g.DrawString(btv, Myfnt, kafd, Sd1, Sd2)
                 End If
             Next
@@ -290,27 +290,27 @@ Partial Public Class insatu
                     MSizeF = g.MeasureString(btv, Myfnt, 2000, sf)
                     ' Uses column 2 for Y-direction lines, where the X direction uses column 1.
                     Sd1 = Int(Val(mh.SinData(i, 2)) + 30) - MSizeF.Width / 2
-                    Sd2 = (2) / brh
+                    Sd2 = (2) / PlanScale
                     g.DrawString(btv, Myfnt, kafd, Sd1, Sd2)
                 End If
             Next
         End If
 
-        ' Undoes the flip from before the labels. It then scales by 1/brh with Y inverted and
-        ' shifts by an offset chosen by brk and brj. The order matters, because each call composes
+        ' Undoes the flip from before the labels. It then scales by 1/PlanScale with Y inverted and
+        ' shifts by an offset chosen by 縮小印刷Flg and brj. The order matters, because each call composes
         ' with the transform before it.
         g.ScaleTransform(1, -1)
-        g.ScaleTransform(1 / brh, -1 / brh)
+        g.ScaleTransform(1 / PlanScale, -1 / PlanScale)
 
-        If brk = 1 Then
+        If 縮小印刷Flg = 1 Then
             If brj = 1 Then
-                ' For example, with bps 800 and PTop 0 this shifts by (-400, -50).
-                g.TranslateTransform((0 - bps) / 2, -50 - mh.PTop)
+                ' For example, with PrintableWidth 800 and PTop 0 this shifts by (-400, -50).
+                g.TranslateTransform((0 - PrintableWidth) / 2, -50 - mh.PTop)
             Else
-                g.TranslateTransform((0 - bps) / 2, -185 - mh.PTop)
+                g.TranslateTransform((0 - PrintableWidth) / 2, -185 - mh.PTop)
             End If
         Else '2013/09/23
-            g.TranslateTransform((0 - bps) / 2, -85 - mh.PTop)
+            g.TranslateTransform((0 - PrintableWidth) / 2, -85 - mh.PTop)
         End If
         ' Blocks this thread for 100 ms, then processes pending window messages before returning.
         Threading.Thread.Sleep(100)

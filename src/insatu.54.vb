@@ -19,17 +19,17 @@ Partial Public Class insatu
         Dim fmt As New System.Drawing.StringFormat()
         ' Page units are millimetres from here on, so every position and offset below is in mm.
         gr.PageUnit = GraphicsUnit.Millimeter
-        ' A bpu of 0 to 5 pulls the left margin in from 20 mm, so bpu 3 gives 17; anything above 5
-        ' is held at 15, and a negative bpu gives more than 20.
-        If bpu <= 5 Then
-            mh.PLeft = 20 - bpu
+        ' A PrintableOffsetX of 0 to 5 pulls the left margin in from 20 mm, so PrintableOffsetX 3 gives 17; anything above 5
+        ' is held at 15, and a negative PrintableOffsetX gives more than 20.
+        If PrintableOffsetX <= 5 Then
+            mh.PLeft = 20 - PrintableOffsetX
         Else
             mh.PLeft = 15
         End If
 
-        ' Same rule for the top margin, from 16 mm: bpv 2 gives 14, and anything above 5 gives 11.
-        If bpv <= 5 Then
-            mh.PTop = 16 - bpv
+        ' Same rule for the top margin, from 16 mm: PrintableOffsetY 2 gives 14, and anything above 5 gives 11.
+        If PrintableOffsetY <= 5 Then
+            mh.PTop = 16 - PrintableOffsetY
         Else
             mh.PTop = 11
         End If
@@ -69,9 +69,9 @@ Partial Public Class insatu
         textFont = New Drawing.Font(mh.InsatuFont, fontSize, FontStyle.Regular)
         posX = mh.PLeft
 
-        ' With bto 1.4 the header lines sit 5 mm lower, at PTop - 5, -2, +1 and +4, one 3 mm step
+        ' With YousiBairitu 1.4 the header lines sit 5 mm lower, at PTop - 5, -2, +1 and +4, one 3 mm step
         ' apart.
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             posY = mh.PTop - 5
         Else
             posY = mh.PTop - 10
@@ -81,7 +81,7 @@ Partial Public Class insatu
         btv = mh.Komoku(0)
         posX = mh.PLeft
 
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             posY = mh.PTop - 2
         Else
             posY = mh.PTop - 7
@@ -93,7 +93,7 @@ Partial Public Class insatu
                 btv = ml.sne() & mh.Komoku(7)
                 posX = mh.PLeft
 
-                If bto = 1.4 Then
+                If YousiBairitu = 1.4 Then
                     posY = mh.PTop + 1
                 Else
                     posY = mh.PTop - 4
@@ -108,13 +108,13 @@ Partial Public Class insatu
                 ' The Komoku(4) line drops one step only when the Komoku(7) line was printed above
                 ' it; otherwise it takes that line's place.
                 If mh.Komoku(7) <> "" Then
-                    If bto = 1.4 Then
+                    If YousiBairitu = 1.4 Then
                         posY = mh.PTop + 4
                     Else
                         posY = mh.PTop - 1
                     End If
                 Else
-                    If bto = 1.4 Then
+                    If YousiBairitu = 1.4 Then
                         posY = mh.PTop + 1
                     Else
                         posY = mh.PTop - 4
@@ -127,7 +127,7 @@ Partial Public Class insatu
 
 
         End If
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             fontSize = 72
             textFont.Dispose()
             textFont = New Drawing.Font(ml.Ό(), fontSize, FontStyle.Bold)
@@ -200,50 +200,50 @@ Partial Public Class insatu
 
         textFont.Dispose()
         textFont = New Drawing.Font(mh.InsatuFont, fontSize, FontStyle.Regular)
-        ' tax may close the form and exit the application before the page number is drawn and btg
+        ' tax may close the form and exit the application before the page number is drawn and RunningPageNo
         ' is advanced.
         tax()
 
         If Checkページ印刷.Checked = True Then
-            ' btg is the running page counter. It jumps forward to bth(1) or bth(30) + 1 only when
+            ' RunningPageNo is the running page counter. It jumps forward to SectionStartPage(1) or SectionStartPage(30) + 1 only when
             ' that is larger, and it is advanced once per page below.
-            If bpj = 31 And Check平面図.Checked = True And bth(1) > 0 And bth(1) > btg Then
+            If bpj = 31 And Check平面図.Checked = True And SectionStartPage(1) > 0 And SectionStartPage(1) > RunningPageNo Then
 
-                btv = ml.nsy() & bth(1)
-                btg = bth(1)
-            ElseIf bpj = 32 And Check金物一覧表.Checked = True And Check平面図金物.Checked = True And bth(30) + 1 > 0 And bth(30) + 1 > btg Then
+                btv = ml.nsy() & SectionStartPage(1)
+                RunningPageNo = SectionStartPage(1)
+            ElseIf bpj = 32 And Check金物一覧表.Checked = True And Check平面図金物.Checked = True And SectionStartPage(30) + 1 > 0 And SectionStartPage(30) + 1 > RunningPageNo Then
 
-                btv = ml.nsy() & (bth(30) + 1)
-                btg = bth(30) + 1 ''「表紙」ページ入れる場合
-            ElseIf bpj = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked = True And bth(30) + 1 > 0 And bth(30) + 1 > btg Then
+                btv = ml.nsy() & (SectionStartPage(30) + 1)
+                RunningPageNo = SectionStartPage(30) + 1 ''「表紙」ページ入れる場合
+            ElseIf bpj = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked = True And SectionStartPage(30) + 1 > 0 And SectionStartPage(30) + 1 > RunningPageNo Then
 
-                btv = ml.nsy() & (bth(30) + 1) ''「表紙」ページ入れる場合
+                btv = ml.nsy() & (SectionStartPage(30) + 1) ''「表紙」ページ入れる場合
 
-                btg = bth(30) + 1
+                RunningPageNo = SectionStartPage(30) + 1
             Else
                 If Check表紙.Checked = True Then '160415　モード選択復活で「表紙」テスト追加
-                    btv = ml.nsy() & btg
+                    btv = ml.nsy() & RunningPageNo
                 Else
                     ' A start number that is empty, non-numeric or not above zero is ignored.
-                    ' Otherwise it shifts the count, so a start of 5 on the first page (btg 1)
+                    ' Otherwise it shifts the count, so a start of 5 on the first page (RunningPageNo 1)
                     ' prints 5.
                     If (Fix(Val(Text印刷開始番号.Text)) <= 0) Then
 
-                        btv = ml.nsy() & btg
+                        btv = ml.nsy() & RunningPageNo
                     Else
 
-                        btv = ml.nsy() & (btg + Fix(Val(Text印刷開始番号.Text)) - 1)
+                        btv = ml.nsy() & (RunningPageNo + Fix(Val(Text印刷開始番号.Text)) - 1)
                     End If
                 End If
 
             End If
-            btg = btg + 1
+            RunningPageNo = RunningPageNo + 1
             If Check頁印刷中央下.Checked = True Then
                 btv = btv + ml.nsz()
                 textSize = gr.MeasureString(btv, textFont, 1000, fmt)
-                ' This tests bto = 1 while the blocks above test 1.4, so every other value, 1.4
+                ' This tests YousiBairitu = 1 while the blocks above test 1.4, so every other value, 1.4
                 ' included, takes the wider offset.
-                If bto = 1 Then
+                If YousiBairitu = 1 Then
                     posX = mh.PLeft + 90 - textSize.Width / 2
                 Else
 
@@ -255,7 +255,7 @@ Partial Public Class insatu
                 gr.DrawString(btv, textFont, Brushes.Black, posX, posY)
             Else
                 textSize = gr.MeasureString(btv, textFont, 1000, fmt)
-                If bto = 1 Then
+                If YousiBairitu = 1 Then
 
                     ' The page number's right edge is aligned to PLeft + 175.
                     posX = mh.PLeft + 175 - textSize.Width

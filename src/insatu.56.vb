@@ -7,7 +7,7 @@ Partial Public Class insatu 'Form
 
 
     ''' <summary>
-    ''' Draws one page header onto G. The page counter btg is updated as a side effect.
+    ''' Draws one page header onto G. The page counter RunningPageNo is updated as a side effect.
     ''' </summary>
     Private Sub 軸組図斜め見出し描画1(ByVal G As Graphics)
         Dim myPen As Pen
@@ -28,17 +28,17 @@ Partial Public Class insatu 'Form
         sf = New StringFormat()
         ' All coordinates below are millimetres. Font sizes stay in points.
         G.PageUnit = System.Drawing.GraphicsUnit.Millimeter
-        ' A bpu of 0–5 gives a 20–15 mm left margin (bpu 3 gives 17). Anything above 5 clamps to
+        ' A PrintableOffsetX of 0–5 gives a 20–15 mm left margin (PrintableOffsetX 3 gives 17). Anything above 5 clamps to
         ' 15.
-        If bpu <= 5 Then
-            ma.mh.PLeft = 20 - bpu
+        If PrintableOffsetX <= 5 Then
+            ma.mh.PLeft = 20 - PrintableOffsetX
         Else
             ma.mh.PLeft = 15
         End If
 
-        ' The same rule applies to the top: a bpv of 0–5 gives 16–11 mm, and above 5 gives 11.
-        If bpv <= 5 Then
-            ma.mh.PTop = 16 - bpv
+        ' The same rule applies to the top: a PrintableOffsetY of 0–5 gives 16–11 mm, and above 5 gives 11.
+        If PrintableOffsetY <= 5 Then
+            ma.mh.PTop = 16 - PrintableOffsetY
         Else
             ma.mh.PTop = 11
         End If
@@ -82,8 +82,8 @@ Partial Public Class insatu 'Form
         FntSize = 8
         Fnt = New Font(ma.mh.InsatuFont, FntSize, FontStyle.Regular)
         x = ma.mh.PLeft
-        ' The header lines test bto = 1.4, but the page-number placement tests bto = 1.
-        If bto = 1.4 Then
+        ' The header lines test YousiBairitu = 1.4, but the page-number placement tests YousiBairitu = 1.
+        If YousiBairitu = 1.4 Then
             y = ma.mh.PTop - 5
         Else
             y = ma.mh.PTop - 10
@@ -94,7 +94,7 @@ Partial Public Class insatu 'Form
 
         x = ma.mh.PLeft
 
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             y = ma.mh.PTop - 2
         Else
             y = ma.mh.PTop - 7
@@ -107,7 +107,7 @@ Partial Public Class insatu 'Form
 
                 btv = ma.ml.sne() & ma.mh.Komoku(7)
                 x = ma.mh.PLeft
-                If bto = 1.4 Then
+                If YousiBairitu = 1.4 Then
                     y = ma.mh.PTop + 1
                 Else
                     y = ma.mh.PTop - 4
@@ -119,13 +119,13 @@ Partial Public Class insatu 'Form
                 btv = ma.ml.snf() & ma.mh.Komoku(4)
                 ' With Komoku(7) empty, Komoku(4) moves up into its row so no blank line is left.
                 If ma.mh.Komoku(7) <> "" Then
-                    If bto = 1.4 Then
+                    If YousiBairitu = 1.4 Then
                         y = ma.mh.PTop + 4
                     Else
                         y = ma.mh.PTop - 1
                     End If
                 Else
-                    If bto = 1.4 Then
+                    If YousiBairitu = 1.4 Then
                         y = ma.mh.PTop + 1
                     Else
                         y = ma.mh.PTop - 4
@@ -138,7 +138,7 @@ Partial Public Class insatu 'Form
         End If
 
         ' Five copies go 50 mm apart, from PTop+40 to PTop+240, centred on x = 205.
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             FntSize = 72
             Fnt = New Font(ma.ml.Ό(), FntSize, FontStyle.Bold)
 
@@ -202,32 +202,32 @@ Partial Public Class insatu 'Form
         Fnt = New Font(ma.mh.InsatuFont, FntSize, FontStyle.Regular)
         If Checkページ印刷.Checked = True Then
 
-            ' The counter btg persists between calls. When the stored page of a section (bth(1),
-            ' or bth(30)+1) is ahead of it, the printed number jumps there and btg resyncs to it.
-            If bpj = 31 And Check平面図.Checked = True And bth(1) > 0 And bth(1) > btg Then
-                btv = ma.ml.nsy() & bth(1)
-                btg = bth(1)
-            ElseIf bpj = 32 And Check金物一覧表.Checked = True And Check平面図金物.Checked = True And bth(30) + 1 > 0 And bth(30) + 1 > btg Then
-                btv = ma.ml.nsy() & (bth(30) + 1)
-                btg = bth(30) + 1
-            ElseIf bpj = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked = True And bth(30) + 1 > 0 And bth(30) + 1 > btg Then
-                btv = ma.ml.nsy() & (bth(30) + 1)
-                btg = bth(30) + 1
+            ' The counter RunningPageNo persists between calls. When the stored page of a section (SectionStartPage(1),
+            ' or SectionStartPage(30)+1) is ahead of it, the printed number jumps there and RunningPageNo resyncs to it.
+            If bpj = 31 And Check平面図.Checked = True And SectionStartPage(1) > 0 And SectionStartPage(1) > RunningPageNo Then
+                btv = ma.ml.nsy() & SectionStartPage(1)
+                RunningPageNo = SectionStartPage(1)
+            ElseIf bpj = 32 And Check金物一覧表.Checked = True And Check平面図金物.Checked = True And SectionStartPage(30) + 1 > 0 And SectionStartPage(30) + 1 > RunningPageNo Then
+                btv = ma.ml.nsy() & (SectionStartPage(30) + 1)
+                RunningPageNo = SectionStartPage(30) + 1
+            ElseIf bpj = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked = True And SectionStartPage(30) + 1 > 0 And SectionStartPage(30) + 1 > RunningPageNo Then
+                btv = ma.ml.nsy() & (SectionStartPage(30) + 1)
+                RunningPageNo = SectionStartPage(30) + 1
             ElseIf Check表紙.Checked = True Then
-                btv = ma.ml.nsy() & btg
+                btv = ma.ml.nsy() & RunningPageNo
             Else
-                ' A blank, non-numeric or non-positive start number leaves btg as printed.
+                ' A blank, non-numeric or non-positive start number leaves RunningPageNo as printed.
                 If Fix(Val(Text印刷開始番号.Text)) <= 0 Then
-                    btv = ma.ml.nsy() & btg
+                    btv = ma.ml.nsy() & RunningPageNo
                 Else
                     ' Because & binds looser than +, the number is summed before joining. For
-                    ' example, btg 3 with start number 10 prints 12.
-                    btv = ma.ml.nsy() & btg + Fix(Val(Text印刷開始番号.Text)) - 1
+                    ' example, RunningPageNo 3 with start number 10 prints 12.
+                    btv = ma.ml.nsy() & RunningPageNo + Fix(Val(Text印刷開始番号.Text)) - 1
                 End If
             End If
 
             ' Advanced after every page so the next call prints the following number.
-            btg = btg + 1
+            RunningPageNo = RunningPageNo + 1
 
             If Check頁印刷中央下.Checked = True Then
 
@@ -235,7 +235,7 @@ Partial Public Class insatu 'Form
                 btv = btv & ma.ml.nsz()
                 meas = G.MeasureString(btv, Fnt, 1000, sf)
 
-                If bto = 1 Then
+                If YousiBairitu = 1 Then
                     x = ma.mh.PLeft + 90 - meas.Width / 2
                 Else
                     x = ma.mh.PLeft + 180 - meas.Width / 2
@@ -250,7 +250,7 @@ Partial Public Class insatu 'Form
                 ' The right edge is aligned at PLeft+175, or PLeft+385.
                 meas = G.MeasureString(btv, Fnt, 1000, sf)
 
-                If bto = 1 Then
+                If YousiBairitu = 1 Then
                     x = ma.mh.PLeft + 175 - meas.Width
 
                 Else
@@ -265,7 +265,7 @@ Partial Public Class insatu 'Form
 
     End Sub
 
-    Private Sub tbb()
+    Private Sub RunSetugoKeisanAll()
 
             ma.mh.SetugoKeisanAll()
 

@@ -21,15 +21,15 @@ Partial Public Class insatu
 		' PageUnit is millimetres, so every coordinate and offset below is in mm.
 		aa.PageUnit = GraphicsUnit.Millimeter
 		
-		' Small bpu values pull the left edge in by that amount, e.g. bpu 3 gives 17 mm; anything
+		' Small PrintableOffsetX values pull the left edge in by that amount, e.g. PrintableOffsetX 3 gives 17 mm; anything
 		' above 5 uses a fixed 15 mm.
-		If bpu <= 5 Then
-			ma.mh.PLeft = 20 - bpu
+		If PrintableOffsetX <= 5 Then
+			ma.mh.PLeft = 20 - PrintableOffsetX
 		Else
 			ma.mh.PLeft = 15
 		End If
-		If bpv <= 5 Then
-			ma.mh.PTop = 16 - bpv
+		If PrintableOffsetY <= 5 Then
+			ma.mh.PTop = 16 - PrintableOffsetY
 		Else
 			ma.mh.PTop = 11
 		End If
@@ -71,8 +71,8 @@ Partial Public Class insatu
 		ac = 8
 		ab = New Font(ma.mh.InsatuFont, ac, System.Drawing.FontStyle.Regular)
 		af = ma.mh.PLeft
-		' When bto is 1.4, the header lines sit 5 mm lower than in the other layout.
-		If bto = 1.4 Then
+		' When YousiBairitu is 1.4, the header lines sit 5 mm lower than in the other layout.
+		If YousiBairitu = 1.4 Then
 			ag = ma.mh.PTop - 5
 		Else
 			ag = ma.mh.PTop - 10
@@ -82,7 +82,7 @@ Partial Public Class insatu
 		btv = ma.mh.Komoku(0)
 		
 		af = ma.mh.PLeft
-		If bto = 1.4 Then
+		If YousiBairitu = 1.4 Then
 			ag = ma.mh.PTop - 2
 		Else
 			ag = ma.mh.PTop - 7
@@ -92,7 +92,7 @@ Partial Public Class insatu
 			If ma.mh.Komoku(7) <> "" Then
 				btv = ma.ml.sne & ma.mh.Komoku(7)
 				af = ma.mh.PLeft
-				If bto = 1.4 Then
+				If YousiBairitu = 1.4 Then
 					ag = ma.mh.PTop + 1
 				Else
 					ag = ma.mh.PTop - 4
@@ -105,13 +105,13 @@ Partial Public Class insatu
 				
 				' Without Komoku(7), this line moves up into its slot so no blank gap is left.
 				If ma.mh.Komoku(7) <> "" Then
-					If bto = 1.4 Then
+					If YousiBairitu = 1.4 Then
 						ag = ma.mh.PTop + 4
 					Else
 						ag = ma.mh.PTop - 1
 					End If
 				Else
-					If bto = 1.4 Then
+					If YousiBairitu = 1.4 Then
 						ag = ma.mh.PTop + 1
 					Else
 						ag = ma.mh.PTop - 4
@@ -122,7 +122,7 @@ Partial Public Class insatu
 			End If
 		End If
 		
-		If bto = 1.4 Then
+		If YousiBairitu = 1.4 Then
 			
 			ac = 72
 			ab.Dispose()
@@ -180,38 +180,38 @@ Partial Public Class insatu
 		ab = New Font(ma.mh.InsatuFont, ac, System.Drawing.FontStyle.Regular)
 		
 		If Checkページ印刷.Checked = True Then
-			' btg persists between pages, so a section start from bth only takes effect when it is
+			' RunningPageNo persists between pages, so a section start from SectionStartPage only takes effect when it is
 			' ahead of the counter.
-			If (bpj = 31 And Check平面図.Checked = True) And bth(1) > 0 And bth(1) > btg Then
-				btv = ma.ml.nsy & bth(1)
-				btg = bth(1)
-			ElseIf (bpj = 32 And Check金物一覧表.Checked And Check平面図金物.Checked = True) And bth(30) + 1 > 0 And bth(30) + 1 > btg Then 
-				btv = ma.ml.nsy & (bth(30) + 1)
-				btg = bth(30) + 1
-			ElseIf (bpj = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked = True) And bth(30) + 1 > 0 And bth(30) + 1 > btg Then 
-				btv = ma.ml.nsy & (bth(30) + 1)
-				btg = bth(30) + 1
+			If (bpj = 31 And Check平面図.Checked = True) And SectionStartPage(1) > 0 And SectionStartPage(1) > RunningPageNo Then
+				btv = ma.ml.nsy & SectionStartPage(1)
+				RunningPageNo = SectionStartPage(1)
+			ElseIf (bpj = 32 And Check金物一覧表.Checked And Check平面図金物.Checked = True) And SectionStartPage(30) + 1 > 0 And SectionStartPage(30) + 1 > RunningPageNo Then 
+				btv = ma.ml.nsy & (SectionStartPage(30) + 1)
+				RunningPageNo = SectionStartPage(30) + 1
+			ElseIf (bpj = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked = True) And SectionStartPage(30) + 1 > 0 And SectionStartPage(30) + 1 > RunningPageNo Then 
+				btv = ma.ml.nsy & (SectionStartPage(30) + 1)
+				RunningPageNo = SectionStartPage(30) + 1
 			Else
 				If Check表紙.Checked = True Then
-					btv = ma.ml.nsy & btg
+					btv = ma.ml.nsy & RunningPageNo
 				Else
 					' A start number that is empty, non-numeric or at most zero is ignored; with
-					' start 5 and btg 1 the page prints 5.
+					' start 5 and RunningPageNo 1 the page prints 5.
 					If Fix(Val(Text印刷開始番号.Text)) <= 0 Then
-						btv = ma.ml.nsy & btg
+						btv = ma.ml.nsy & RunningPageNo
 					Else
-						btv = ma.ml.nsy & btg + Fix(Val(Text印刷開始番号.Text)) - 1
+						btv = ma.ml.nsy & RunningPageNo + Fix(Val(Text印刷開始番号.Text)) - 1
 					End If
 				End If
 			End If
 			' The counter advances on every page that shows a number, whichever branch chose the
 			' text.
-			btg = btg + 1
+			RunningPageNo = RunningPageNo + 1
 			
 			If Check頁印刷中央下.Checked = True Then
 				btv = btv & ma.ml.nsz
 				ai = aa.MeasureString(btv, ab, 1000, ah)
-				If bto = 1 Then
+				If YousiBairitu = 1 Then
 					af = ma.mh.PLeft + 90 - ai.Width / 2
 				Else
 					af = ma.mh.PLeft + 180 - ai.Width / 2
@@ -222,7 +222,7 @@ Partial Public Class insatu
 			Else
 				ai = aa.MeasureString(btv, ab, 1000, ah)
 				
-				If bto = 1 Then
+				If YousiBairitu = 1 Then
 					' The number is right-aligned, so its right edge ends at PLeft + 175.
 					af = ma.mh.PLeft + 175 - ai.Width
 				Else

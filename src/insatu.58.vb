@@ -35,15 +35,15 @@ Partial Public Class insatu
         x = New Single(4) {}
 
         '描画開始点
-        If bpu <= 5 Then
-            ' The left edge follows bpu only up to 5: bpu 0 gives 30, bpu 5 gives 25, and any
+        If PrintableOffsetX <= 5 Then
+            ' The left edge follows PrintableOffsetX only up to 5: PrintableOffsetX 0 gives 30, PrintableOffsetX 5 gives 25, and any
             ' larger value stays at 25. PTop works the same way, going from 16 down to 11.
-            mh.PLeft = 30 - bpu
+            mh.PLeft = 30 - PrintableOffsetX
         Else
             mh.PLeft = 25
         End If
-        If bpv <= 5 Then
-            mh.PTop = 16 - bpv
+        If PrintableOffsetY <= 5 Then
+            mh.PTop = 16 - PrintableOffsetY
         Else
             mh.PTop = 11
         End If
@@ -695,9 +695,9 @@ Partial Public Class insatu
         aa.DrawString(btv, MyFont, Brushes.Black, xp1, yp1)
 
         bqx = bqx + 4
-        ' bqz keeps the top of the rows under the centred heading. The divider at PLeft + 25,
+        ' ColumnLineTopY keeps the top of the rows under the centred heading. The divider at PLeft + 25,
         ' drawn at the end, then starts below the heading instead of crossing it.
-        bqz = bqx
+        ColumnLineTopY = bqx
         aa.DrawLine(p, mh.PLeft, bqx, mh.PLeft + 160, bqx)
         bqx = bqx + 4
         btv = ml.ΟҒ
@@ -932,8 +932,8 @@ Partial Public Class insatu
         aa.DrawLine(p, mh.PLeft + 160, bqy, mh.PLeft + 160, bqx)
 
         p.Width = 0.1
-        ' Drawn thin after Width is reset, starting from bqz so that it skips the heading row.
-        aa.DrawLine(p, mh.PLeft + 25, bqz, mh.PLeft + 25, bqx)
+        ' Drawn thin after Width is reset, starting from ColumnLineTopY so that it skips the heading row.
+        aa.DrawLine(p, mh.PLeft + 25, ColumnLineTopY, mh.PLeft + 25, bqx)
 
         MyFont.Dispose()
         stringFormat1.Dispose()

@@ -6,7 +6,7 @@ Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Draws one page's header, watermark and page number. Each call advances btg when page numbers
+    ''' Draws one page's header, watermark and page number. Each call advances RunningPageNo when page numbers
     ''' are on, so call it exactly once per printed page or the numbers skip.
     ''' </summary>
     Private Sub 水平構面見出し描画(ByVal gr As System.Drawing.Graphics)
@@ -27,16 +27,16 @@ Partial Public Class insatu
         ' Every coordinate below is in millimetres from here on.
         gr.PageUnit = GraphicsUnit.Millimeter
 
-        ' Offsets up to 5 pull the margin in, e.g. bpu = 3 gives PLeft = 17 mm; any offset above 5
+        ' Offsets up to 5 pull the margin in, e.g. PrintableOffsetX = 3 gives PLeft = 17 mm; any offset above 5
         ' gives the fixed 15 mm.
-        If bpu <= 5 Then
-            ma.mh.PLeft = 20 - bpu
+        If PrintableOffsetX <= 5 Then
+            ma.mh.PLeft = 20 - PrintableOffsetX
         Else
             ma.mh.PLeft = 15
         End If
 
-        If bpv <= 5 Then
-            ma.mh.PTop = 16 - bpv
+        If PrintableOffsetY <= 5 Then
+            ma.mh.PTop = 16 - PrintableOffsetY
         Else
             ma.mh.PTop = 11
         End If
@@ -79,7 +79,7 @@ Partial Public Class insatu
         fnt.Dispose()
         fnt = New Font(ma.mh.InsatuFont, fsz, FontStyle.Regular)
         xx = ma.mh.PLeft
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             yy = ma.mh.PTop - 5
         Else
             yy = ma.mh.PTop - 10
@@ -88,7 +88,7 @@ Partial Public Class insatu
 
         btv = ma.mh.Komoku(0)
         xx = ma.mh.PLeft
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             yy = ma.mh.PTop - 2
         Else
             yy = ma.mh.PTop - 7
@@ -100,7 +100,7 @@ Partial Public Class insatu
             If ma.mh.Komoku(7) <> "" Then
                 btv = ma.ml.sne() & ma.mh.Komoku(7)
                 xx = ma.mh.PLeft
-                If bto = 1.4 Then
+                If YousiBairitu = 1.4 Then
                     yy = ma.mh.PTop + 1
                 Else
                     yy = ma.mh.PTop - 4
@@ -111,13 +111,13 @@ Partial Public Class insatu
                 btv = ma.ml.snf() & ma.mh.Komoku(4)
                 ' When Komoku(7) is empty, this line moves up into its slot.
                 If ma.mh.Komoku(7) <> "" Then
-                    If bto = 1.4 Then
+                    If YousiBairitu = 1.4 Then
                         yy = ma.mh.PTop + 4
                     Else
                         yy = ma.mh.PTop - 1
                     End If
                 Else
-                    If bto = 1.4 Then
+                    If YousiBairitu = 1.4 Then
                         yy = ma.mh.PTop + 1
                     Else
                         yy = ma.mh.PTop - 4
@@ -128,7 +128,7 @@ Partial Public Class insatu
             End If
         End If
         ' Five watermark copies 50 mm apart, centred on PTop + 40, 90, 140, 190 and 240.
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             fsz = 72
             fnt.Dispose()
             fnt = New Font(ma.ml.Ό(), fsz, FontStyle.Bold)
@@ -179,28 +179,28 @@ Partial Public Class insatu
         fnt.Dispose()
         fnt = New Font(ma.mh.InsatuFont, fsz, FontStyle.Regular) 'ver6.1.4ver9
         If Checkページ印刷.Checked = True Then
-            ' Jumps the counter to the page stored in bth only when that page is ahead of btg, so
+            ' Jumps the counter to the page stored in SectionStartPage only when that page is ahead of RunningPageNo, so
             ' numbering never goes backwards.
-            If (bpj = 31 And Check平面図.Checked = True And bth(1) > 0 And bth(1) > btg) Then      '平面図
-                btv = ma.ml.nsy() & bth(1)
-                btg = CInt(bth(1))
-            ElseIf (bpj = 32 And Check金物一覧表.Checked = True And Check平面図金物.Checked = True And bth(30) + 1 > 0 And bth(30) + 1 > btg) Then   '解説書:金物一覧表
-                btv = ma.ml.nsy() & bth(30) + 1
-                btg = CInt(bth(30) + 1)
-            ElseIf (bpj = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked = True And bth(30) + 1 > 0 And bth(30) + 1 > btg) Then   '解説書:金物一覧表
-                btv = ma.ml.nsy() & bth(30) + 1
-                btg = CInt(bth(30) + 1)
+            If (bpj = 31 And Check平面図.Checked = True And SectionStartPage(1) > 0 And SectionStartPage(1) > RunningPageNo) Then      '平面図
+                btv = ma.ml.nsy() & SectionStartPage(1)
+                RunningPageNo = CInt(SectionStartPage(1))
+            ElseIf (bpj = 32 And Check金物一覧表.Checked = True And Check平面図金物.Checked = True And SectionStartPage(30) + 1 > 0 And SectionStartPage(30) + 1 > RunningPageNo) Then   '解説書:金物一覧表
+                btv = ma.ml.nsy() & SectionStartPage(30) + 1
+                RunningPageNo = CInt(SectionStartPage(30) + 1)
+            ElseIf (bpj = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked = True And SectionStartPage(30) + 1 > 0 And SectionStartPage(30) + 1 > RunningPageNo) Then   '解説書:金物一覧表
+                btv = ma.ml.nsy() & SectionStartPage(30) + 1
+                RunningPageNo = CInt(SectionStartPage(30) + 1)
             ElseIf Check表紙.Checked = True Then
-                btv = ma.ml.nsy() & btg
+                btv = ma.ml.nsy() & RunningPageNo
             ElseIf Fix(Val(Text印刷開始番号.Text)) <= 0 Then
-                btv = ma.ml.nsy() & btg
+                btv = ma.ml.nsy() & RunningPageNo
             Else
-                ' Only the shown number is shifted, not btg. For example, btg = 3 with a start of
+                ' Only the shown number is shifted, not RunningPageNo. For example, RunningPageNo = 3 with a start of
                 ' 10 prints 12.
-                btv = ma.ml.nsy() & (btg + Fix(Val(Text印刷開始番号.Text)) - 1)
+                btv = ma.ml.nsy() & (RunningPageNo + Fix(Val(Text印刷開始番号.Text)) - 1)
             End If
-            ' Incremented after the number is built, so btg always holds the next page.
-            btg += 1       ' ページNo.加算
+            ' Incremented after the number is built, so RunningPageNo always holds the next page.
+            RunningPageNo += 1       ' ページNo.加算
 
             If Check頁印刷中央下.Checked = True Then
                 btv += ma.ml.nsz()

@@ -16,16 +16,16 @@ Partial Public Class insatu
         ' Every coordinate below is in millimetres because the page unit is set here.
         gr.PageUnit = GraphicsUnit.Millimeter
         '' ''//最下部注意書き
-        If bpu <= 5 Then
-            ' Left margin shrinks by one millimetre per unit of bpu, e.g. bpu 3 gives 17; any
+        If PrintableOffsetX <= 5 Then
+            ' Left margin shrinks by one millimetre per unit of PrintableOffsetX, e.g. PrintableOffsetX 3 gives 17; any
             ' value above 5 gives 15.
-            ma.mh.PLeft = 20 - bpu
+            ma.mh.PLeft = 20 - PrintableOffsetX
         Else
             ma.mh.PLeft = 15
         End If
-        ' Top margin works the same way, e.g. bpv 2 gives 14; any value above 5 gives 11.
-        If bpv <= 5 Then
-            ma.mh.PTop = 16 - bpv
+        ' Top margin works the same way, e.g. PrintableOffsetY 2 gives 14; any value above 5 gives 11.
+        If PrintableOffsetY <= 5 Then
+            ma.mh.PTop = 16 - PrintableOffsetY
         Else
             ma.mh.PTop = 11
         End If
@@ -59,9 +59,9 @@ Partial Public Class insatu
         fontSize = 8
         fnt = New Font(ma.mh.InsatuFont, fontSize, FontStyle.Regular)
         x = ma.mh.PLeft
-        ' A bto of 1.4 (four pages per sheet) puts the header 5 mm lower than otherwise; header
+        ' A YousiBairitu of 1.4 (four pages per sheet) puts the header 5 mm lower than otherwise; header
         ' lines are 3 mm apart.
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             y = ma.mh.PTop - 5
         Else
             y = ma.mh.PTop - 10
@@ -69,7 +69,7 @@ Partial Public Class insatu
         gr.DrawString(btv, fnt, Brushes.Black, x, y)
         btv = ma.mh.Komoku(0) ' 名称付け
         x = ma.mh.PLeft
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             y = ma.mh.PTop - 2
         Else
             y = ma.mh.PTop - 7
@@ -79,7 +79,7 @@ Partial Public Class insatu
             If ma.mh.Komoku(7) <> "" Then
                 btv = ma.ml.sne() & ma.mh.Komoku(7)
                 x = ma.mh.PLeft
-                If bto = 1.4 Then
+                If YousiBairitu = 1.4 Then
                     y = ma.mh.PTop + 1
                 Else
                     y = ma.mh.PTop - 4
@@ -91,13 +91,13 @@ Partial Public Class insatu
                 ' The second client line drops 3 mm only when Komoku(7) was printed, otherwise it
                 ' takes that line's place.
                 If ma.mh.Komoku(7) <> "" Then
-                    If bto = 1.4 Then
+                    If YousiBairitu = 1.4 Then
                         y = ma.mh.PTop + 4
                     Else
                         y = ma.mh.PTop - 1
                     End If
                 Else
-                    If bto = 1.4 Then
+                    If YousiBairitu = 1.4 Then
                         y = ma.mh.PTop + 1
                     Else
                         y = ma.mh.PTop - 4
@@ -110,7 +110,7 @@ Partial Public Class insatu
         ' The watermark is drawn five times, 50 mm apart from PTop+40 to PTop+240, centred on x
         ' 205 here and on x 105 in the other branch.
         fnt.Dispose()
-        If bto = 1.4 Then '' 1頁に4枚の場合
+        If YousiBairitu = 1.4 Then '' 1頁に4枚の場合
             fontSize = 72
             fnt = New Font(ma.ml.Ό(), fontSize, FontStyle.Bold)
             btw = ma.ml.sng() ''//すかし文字
@@ -158,39 +158,39 @@ Partial Public Class insatu
         fnt = New Font(ma.mh.InsatuFont, fontSize, FontStyle.Regular)
         If Checkページ印刷.Checked = True Then
             ' The number jumps ahead to the stored section page only when that page is beyond the
-            ' running count; btg is then reset to it so later pages continue from there.
-            If bpj = 31 And Check平面図.Checked = True And bth(1) > 0 And bth(1) > btg Then
-                btv = ma.ml.nsy() & bth(1)
-                btg = bth(1)
-            ElseIf bpj = 32 And Check金物一覧表.Checked = True And Check平面図金物.Checked = True And bth(30) + 1 > 0 And bth(30) + 1 > btg Then
-                ' Addition binds tighter than &, so bth(30) 7 prints as 8.
-                btv = ma.ml.nsy() & bth(30) + 1
-                btg = bth(30) + 1
-            ElseIf bpj = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked = True And bth(30) + 1 > 0 And bth(30) + 1 > btg Then
-                btv = ma.ml.nsy() & bth(30) + 1
-                btg = bth(30) + 1
+            ' running count; RunningPageNo is then reset to it so later pages continue from there.
+            If bpj = 31 And Check平面図.Checked = True And SectionStartPage(1) > 0 And SectionStartPage(1) > RunningPageNo Then
+                btv = ma.ml.nsy() & SectionStartPage(1)
+                RunningPageNo = SectionStartPage(1)
+            ElseIf bpj = 32 And Check金物一覧表.Checked = True And Check平面図金物.Checked = True And SectionStartPage(30) + 1 > 0 And SectionStartPage(30) + 1 > RunningPageNo Then
+                ' Addition binds tighter than &, so SectionStartPage(30) 7 prints as 8.
+                btv = ma.ml.nsy() & SectionStartPage(30) + 1
+                RunningPageNo = SectionStartPage(30) + 1
+            ElseIf bpj = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked = True And SectionStartPage(30) + 1 > 0 And SectionStartPage(30) + 1 > RunningPageNo Then
+                btv = ma.ml.nsy() & SectionStartPage(30) + 1
+                RunningPageNo = SectionStartPage(30) + 1
             Else
                 If Check表紙.Checked Then
-                    btv = ma.ml.nsy() & btg
+                    btv = ma.ml.nsy() & RunningPageNo
                 Else
                     ' A blank, non-numeric or non-positive start number leaves the running count
-                    ' unchanged; start 10 with btg 3 prints 12.
+                    ' unchanged; start 10 with RunningPageNo 3 prints 12.
                     If Fix(Val(Text印刷開始番号.Text)) <= 0 Then
-                        btv = ma.ml.nsy() & btg ''//連番号
+                        btv = ma.ml.nsy() & RunningPageNo ''//連番号
                     Else
-                        btv = ma.ml.nsy() & btg + Fix(Val(Text印刷開始番号.Text)) - 1
+                        btv = ma.ml.nsy() & RunningPageNo + Fix(Val(Text印刷開始番号.Text)) - 1
                     End If
                 End If
             End If
             ' Incremented only after the text is built, so this page shows the old value.
-            btg = btg + 1 ''//頁番号を自動的に次に進める
+            RunningPageNo = RunningPageNo + 1 ''//頁番号を自動的に次に進める
             ' May close this form and exit the application before anything else is drawn.
             tbe()
             If Check頁印刷中央下.Checked = True Then  ''//頁番号を下部中央に印刷
                 btv = btv & ma.ml.nsz()
                 textSize = gr.MeasureString(btv, fnt, 1000, fmt)
-                ' Any bto other than 1, including 1.4, uses the wider centre at PLeft+180.
-                If bto = 1 Then
+                ' Any YousiBairitu other than 1, including 1.4, uses the wider centre at PLeft+180.
+                If YousiBairitu = 1 Then
                     x = ma.mh.PLeft + 90 - textSize.Width / 2
                 Else
                     x = ma.mh.PLeft + 180 - textSize.Width / 2
@@ -199,7 +199,7 @@ Partial Public Class insatu
                 gr.DrawString(btv, fnt, Brushes.Black, x, y)
             Else
                 textSize = gr.MeasureString(btv, fnt, 1000, fmt)
-                If bto = 1 Then ''(全紙)
+                If YousiBairitu = 1 Then ''(全紙)
                     x = ma.mh.PLeft + 175 - textSize.Width
                 Else
                     x = ma.mh.PLeft + (175 * 2 + 35) - textSize.Width

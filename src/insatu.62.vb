@@ -29,15 +29,15 @@ Partial Public Class insatu
         Dim textSize As SizeF
 
         ' All coordinates are in millimetres. Offsets up to 5 pull the left margin in from 20, so
-        ' bpu = 3 gives 17. Any larger offset fixes it at 15.
-        If bpu <= 5 Then
-            ma.mh.PLeft = 20 - bpu
+        ' PrintableOffsetX = 3 gives 17. Any larger offset fixes it at 15.
+        If PrintableOffsetX <= 5 Then
+            ma.mh.PLeft = 20 - PrintableOffsetX
         Else
             ma.mh.PLeft = 15
         End If
-        If bpv <= 5 Then
-            ' bpv = 2 gives a top margin of 14. Any offset above 5 fixes it at 11.
-            ma.mh.PTop = 16 - bpv
+        If PrintableOffsetY <= 5 Then
+            ' PrintableOffsetY = 2 gives a top margin of 14. Any offset above 5 fixes it at 11.
+            ma.mh.PTop = 16 - PrintableOffsetY
         Else
             ma.mh.PTop = 11
         End If
@@ -82,8 +82,8 @@ Partial Public Class insatu
         fntSize = 8
         fnt = New System.Drawing.Font(ma.mh.InsatuFont, fntSize, System.Drawing.FontStyle.Regular)
         posX = ma.mh.PLeft
-        ' With bto = 1.4 each header row sits 5 mm lower than otherwise.
-        If bto = 1.4 Then
+        ' With YousiBairitu = 1.4 each header row sits 5 mm lower than otherwise.
+        If YousiBairitu = 1.4 Then
             posY = ma.mh.PTop - 5
         Else
             posY = ma.mh.PTop - 10
@@ -93,7 +93,7 @@ Partial Public Class insatu
 
         btv = ma.mh.Komoku(0)
         posX = ma.mh.PLeft
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             posY = ma.mh.PTop - 2
         Else
             posY = ma.mh.PTop - 7
@@ -106,7 +106,7 @@ Partial Public Class insatu
             If ma.mh.Komoku(7) <> "" Then
                 btv = ma.ml.sne() & ma.mh.Komoku(7)
                 posX = ma.mh.PLeft
-                If bto = 1.4 Then
+                If YousiBairitu = 1.4 Then
                     posY = ma.mh.PTop + 1
                 Else
                     posY = ma.mh.PTop - 4
@@ -120,13 +120,13 @@ Partial Public Class insatu
 
                 ' With no Komoku(7) line, this line moves up into that slot.
                 If ma.mh.Komoku(7) <> "" Then
-                    If bto = 1.4 Then
+                    If YousiBairitu = 1.4 Then
                         posY = ma.mh.PTop + 4
                     Else
                         posY = ma.mh.PTop - 1
                     End If
                 Else
-                    If bto = 1.4 Then
+                    If YousiBairitu = 1.4 Then
                         posY = ma.mh.PTop + 1
                     Else
                         posY = ma.mh.PTop - 4
@@ -139,7 +139,7 @@ Partial Public Class insatu
 
         End If
 
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
 
             fnt.Dispose()
             fntSize = 72
@@ -220,41 +220,41 @@ Partial Public Class insatu
 
         If Checkページ印刷.Checked = True Then
 
-            ' btg is the running page counter. These branches jump it to a section's first page
+            ' RunningPageNo is the running page counter. These branches jump it to a section's first page
             ' only when that page is ahead of the counter, so numbering never goes backwards.
-            If bpj = 31 And Check平面図.Checked = True And bth(1) > 0 And bth(1) > btg Then
+            If bpj = 31 And Check平面図.Checked = True And SectionStartPage(1) > 0 And SectionStartPage(1) > RunningPageNo Then
 
-                btv = ma.ml.nsy() & bth(1)
-                btg = bth(1)
+                btv = ma.ml.nsy() & SectionStartPage(1)
+                RunningPageNo = SectionStartPage(1)
 
-            ElseIf bpj = 32 And Check金物一覧表.Checked = True And Check平面図金物.Checked = True And bth(30) + 1 > 0 And bth(30) + 1 > btg Then
+            ElseIf bpj = 32 And Check金物一覧表.Checked = True And Check平面図金物.Checked = True And SectionStartPage(30) + 1 > 0 And SectionStartPage(30) + 1 > RunningPageNo Then
 
-                btv = ma.ml.nsy() & bth(30) + 1
-                btg = bth(30) + 1
+                btv = ma.ml.nsy() & SectionStartPage(30) + 1
+                RunningPageNo = SectionStartPage(30) + 1
 
-            ElseIf bpj = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked = True And bth(30) + 1 > 0 And bth(30) + 1 > btg Then
+            ElseIf bpj = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked = True And SectionStartPage(30) + 1 > 0 And SectionStartPage(30) + 1 > RunningPageNo Then
 
-                btv = ma.ml.nsy() & bth(30) + 1
-                btg = bth(30) + 1
+                btv = ma.ml.nsy() & SectionStartPage(30) + 1
+                RunningPageNo = SectionStartPage(30) + 1
 
             ElseIf Check表紙.Checked = True Then
 
-                btv = ma.ml.nsy() & btg
+                btv = ma.ml.nsy() & RunningPageNo
 
             ElseIf Fix(Val(Text印刷開始番号.Text)) <= 0 Then
 
-                btv = ma.ml.nsy() & btg
+                btv = ma.ml.nsy() & RunningPageNo
 
             Else
 
-                ' The start number offsets the counter: btg = 1 with a start of 5 prints 5. Blank
+                ' The start number offsets the counter: RunningPageNo = 1 with a start of 5 prints 5. Blank
                 ' or non-numeric text gives Val 0 and falls to the branch above.
-                btv = ma.ml.nsy() & btg + Fix(Val(Text印刷開始番号.Text)) - 1
+                btv = ma.ml.nsy() & RunningPageNo + Fix(Val(Text印刷開始番号.Text)) - 1
 
             End If
 
             ' The counter advances after every page, whichever branch set the text.
-            btg += 1
+            RunningPageNo += 1
 
             If Check頁印刷中央下.Checked = True Then
 
@@ -262,9 +262,9 @@ Partial Public Class insatu
 
                 textSize = g.MeasureString(btv, fnt, 1000, fmt)
 
-                ' Only bto = 1 uses the narrow positions; any other value, including 1.4, uses the
+                ' Only YousiBairitu = 1 uses the narrow positions; any other value, including 1.4, uses the
                 ' wide ones.
-                If bto = 1 Then
+                If YousiBairitu = 1 Then
                     posX = (ma.mh.PLeft + 90) - (textSize.Width / 2)
                 Else
                     posX = (ma.mh.PLeft + 180) - (textSize.Width / 2)
@@ -277,7 +277,7 @@ Partial Public Class insatu
 
                 textSize = g.MeasureString(btv, fnt, 1000, fmt)
 
-                If bto = 1 Then
+                If YousiBairitu = 1 Then
                     ' Right-aligned so that longer numbers grow leftwards from PLeft + 175.
                     posX = (ma.mh.PLeft + 175) - textSize.Width
                 Else

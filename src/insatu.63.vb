@@ -1,7 +1,7 @@
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 
-    Private Sub tbg()
+    Private Sub CalcSetugoKekkaXLines()
 
         '第一段
 
@@ -70,9 +70,9 @@ fu:
 
         Dim maxi
 
-        tbk()
+        FillKenkokuSetugoXLine()
 
-        tbb()
+        RunSetugoKeisanAll()
 
         ' Caps the scan at 51 columns, indices 0 to 50.
         If ListBox2.Items.Count < 51 Then

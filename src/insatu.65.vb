@@ -3,7 +3,7 @@ Imports KabeChk6.ma
 Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 
-    Private Sub tbh()
+    Private Sub CalcSetugoKekkaYLines()
         '断面水平力表設定
         Dim i, j, k, Row As Integer
         Dim UNch2 As Object
@@ -48,8 +48,8 @@ Contsinn:
             Next
         Next
         Call WidthSantei()
-        Call tbl()
-        Call tbb()
+        Call FillKenkokuSetugoYLine()
+        Call RunSetugoKeisanAll()
         ' The cap of 50 keeps Row within 2 to 52, the range the final pass covers. An empty list
         ' skips the line.
         If ListBox1.Items.Count < 51 Then

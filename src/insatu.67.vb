@@ -1,7 +1,7 @@
 Partial Public Class insatu
     Inherits Form
 
-    Private Sub tbi()
+    Private Sub CalcSetugoKekkaNanameLines()
         Dim Tate As Integer
         Dim Yoko As Integer
         Dim K As Integer
@@ -31,9 +31,9 @@ Partial Public Class insatu
             Next Yoko
             mh.NTori = K
 
-            tbm() '接合表にデータ入力
+            FillKenkokuSetugoNanameLine() '接合表にデータ入力
 
-            tbb() '交差点の接合耐力と補強筋量の計算
+            RunSetugoKeisanAll() '交差点の接合耐力と補強筋量の計算
 
             For Kc = 1 To mh.KenkokuSetugoCount
 

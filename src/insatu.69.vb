@@ -8,7 +8,7 @@ Partial Public Class insatu
     ''' JikuHyoji is 1. This routine never clears a row, so cells it does not write keep their
     ''' earlier values.
     ''' </summary>
-    Private Sub tbk()
+    Private Sub FillKenkokuSetugoXLine()
         Dim Xi As Integer, Xi2 As Integer, SinCnt As Integer, kao As Integer
         Dim Xc As Integer = 0
         Dim TTTT As Object

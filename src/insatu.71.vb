@@ -11,7 +11,7 @@ Partial Public Class insatu
     ''' starting at row 1. This method never clears either table: any cell that no branch writes
     ''' keeps whatever it held before the call.
     ''' </summary>
-    Private Sub tbl()
+    Private Sub FillKenkokuSetugoYLine()
         Dim i, ii, j, k As Integer
         Dim kl As Integer = 0
         Dim KabeOK As Boolean

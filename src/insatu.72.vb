@@ -3,7 +3,7 @@ Partial Class insatu
 
     ''' <summary>
     ''' Draws the header text, the gray repeated mark and the optional page number on one page;
-    ''' coordinates below are in millimetres. It advances the page counter btg once per call
+    ''' coordinates below are in millimetres. It advances the page counter RunningPageNo once per call
     ''' whenever page printing is checked.
     ''' </summary>
     Private Sub 耐力壁線見出し描画1(ByVal g As System.Drawing.Graphics)
@@ -18,16 +18,16 @@ Partial Class insatu
         Dim saEffectSString1 As Single
         Dim strFormat As System.Drawing.StringFormat = New System.Drawing.StringFormat()
         g.PageUnit = System.Drawing.GraphicsUnit.Millimeter
-        ' Left margin shrinks as bpu grows, e.g. bpu 3 gives 17 mm; above 5 it stays at 15, the
-        ' same as bpu 5.
-        If bpu <= 5 Then 'X軸補正
-            ma.mh.PLeft = 20 - bpu
+        ' Left margin shrinks as PrintableOffsetX grows, e.g. PrintableOffsetX 3 gives 17 mm; above 5 it stays at 15, the
+        ' same as PrintableOffsetX 5.
+        If PrintableOffsetX <= 5 Then 'X軸補正
+            ma.mh.PLeft = 20 - PrintableOffsetX
         Else
             ma.mh.PLeft = 15
         End If
-        ' Top margin works the same way, e.g. bpv 2 gives 14 mm; above 5 it stays at 11.
-        If bpv <= 5 Then 'Y軸補正
-            ma.mh.PTop = 16 - bpv
+        ' Top margin works the same way, e.g. PrintableOffsetY 2 gives 14 mm; above 5 it stays at 11.
+        If PrintableOffsetY <= 5 Then 'Y軸補正
+            ma.mh.PTop = 16 - PrintableOffsetY
         Else
             ma.mh.PTop = 11
         End If
@@ -64,9 +64,9 @@ Partial Class insatu
         gothicFont.Dispose()
         gothicFont = New System.Drawing.Font(ma.mh.InsatuFont, sz, System.Drawing.FontStyle.Regular)
         saEffectSString = ma.mh.PLeft
-        ' Only bto exactly 1.4 counts as A3; any other value uses the A4 header positions, 5 mm
+        ' Only YousiBairitu exactly 1.4 counts as A3; any other value uses the A4 header positions, 5 mm
         ' higher. Header rows are 3 mm apart.
-        If bto = 1.4 Then     'A3
+        If YousiBairitu = 1.4 Then     'A3
             saEffectSString1 = ma.mh.PTop - 5
         Else                  'A4
             saEffectSString1 = ma.mh.PTop - 10
@@ -75,7 +75,7 @@ Partial Class insatu
 
         btv = ma.mh.Komoku(0)
         saEffectSString = ma.mh.PLeft
-        If bto = 1.4 Then 'A3
+        If YousiBairitu = 1.4 Then 'A3
             saEffectSString1 = ma.mh.PTop - 2
         Else               'A4
             saEffectSString1 = ma.mh.PTop - 7
@@ -86,7 +86,7 @@ Partial Class insatu
             If ma.mh.Komoku(7) <> "" Then
                 btv = ma.ml.sne & ma.mh.Komoku(7)
                 saEffectSString = ma.mh.PLeft
-                If bto = 1.4 Then     'A3
+                If YousiBairitu = 1.4 Then     'A3
                     saEffectSString1 = ma.mh.PTop + 1
                 Else                  'A4
                     saEffectSString1 = ma.mh.PTop - 4
@@ -97,13 +97,13 @@ Partial Class insatu
                 btv = ma.ml.snf & ma.mh.Komoku(4)
                 ' With no Komoku(7) line, Komoku(4) moves up into its row so no gap is left.
                 If (ma.mh.Komoku(7) <> "") Then
-                    If bto = 1.4 Then     'A3
+                    If YousiBairitu = 1.4 Then     'A3
                         saEffectSString1 = ma.mh.PTop + 4
                     Else                  'A4
                         saEffectSString1 = ma.mh.PTop - 1
                     End If
                 Else
-                    If bto = 1.4 Then     'A3
+                    If YousiBairitu = 1.4 Then     'A3
                         saEffectSString1 = ma.mh.PTop + 1
                     Else                  'A4
                         saEffectSString1 = ma.mh.PTop - 4
@@ -116,7 +116,7 @@ Partial Class insatu
 
         ' Five copies of the mark, 50 mm apart from PTop+40 to PTop+240, each centred on x = 205
         ' (A3) or 105 (A4). For example, a mark 100 mm wide starts at x = 155 on A3.
-        If (bto = 1.4) Then
+        If (YousiBairitu = 1.4) Then
             sz = 72
             gothicFont.Dispose()
             gothicFont = New Font(ma.ml.Ό, sz, FontStyle.Bold)
@@ -169,34 +169,34 @@ Partial Class insatu
         If Checkページ印刷.Checked Then
             ' For these pages the counter jumps forward to the stored page value when that is
             ' larger, so it never moves back.
-            If bpj = 31 And Check平面図.Checked And bth(1) > 0 And bth(1) > btg Then
-                btv = ma.ml.nsy & bth(1)
-                btg = bth(1)
-            ElseIf bpj = 32 And Check金物一覧表.Checked And Check平面図金物.Checked And bth(30) + 1 > 0 And bth(30) + 1 > btg Then
-                btv = ma.ml.nsy & bth(30) + 1
-                btg = bth(30) + 1
-            ElseIf bpj = 32 And Not Check金物一覧表.Checked And Check平面図金物.Checked And bth(30) + 1 > 0 And bth(30) + 1 > btg Then
-                btv = ma.ml.nsy & bth(30) + 1
-                btg = bth(30) + 1
+            If bpj = 31 And Check平面図.Checked And SectionStartPage(1) > 0 And SectionStartPage(1) > RunningPageNo Then
+                btv = ma.ml.nsy & SectionStartPage(1)
+                RunningPageNo = SectionStartPage(1)
+            ElseIf bpj = 32 And Check金物一覧表.Checked And Check平面図金物.Checked And SectionStartPage(30) + 1 > 0 And SectionStartPage(30) + 1 > RunningPageNo Then
+                btv = ma.ml.nsy & SectionStartPage(30) + 1
+                RunningPageNo = SectionStartPage(30) + 1
+            ElseIf bpj = 32 And Not Check金物一覧表.Checked And Check平面図金物.Checked And SectionStartPage(30) + 1 > 0 And SectionStartPage(30) + 1 > RunningPageNo Then
+                btv = ma.ml.nsy & SectionStartPage(30) + 1
+                RunningPageNo = SectionStartPage(30) + 1
             ElseIf Check表紙.Checked Then
-                btv = ma.ml.nsy & btg
+                btv = ma.ml.nsy & RunningPageNo
             Else
                 ' Fix drops any fraction. A start number of zero, a negative one or non-numeric
-                ' text uses the raw counter. Otherwise the number is offset, e.g. btg 3 with start
+                ' text uses the raw counter. Otherwise the number is offset, e.g. RunningPageNo 3 with start
                 ' 10 prints 12.
                 If Fix(Val(Text印刷開始番号.Text)) <= 0 Then
-                    btv = ma.ml.nsy & btg
+                    btv = ma.ml.nsy & RunningPageNo
                 Else
-                    btv = ma.ml.nsy & (btg + Fix(Val(Text印刷開始番号.Text)) - 1)
+                    btv = ma.ml.nsy & (RunningPageNo + Fix(Val(Text印刷開始番号.Text)) - 1)
                 End If
             End If
-            btg = btg + 1
+            RunningPageNo = RunningPageNo + 1
             If Check頁印刷中央下.Checked Then
                 btv = btv & ma.ml.nsz
                 textSize = g.MeasureString(btv, gothicFont, 1000, strFormat)
-                ' Here only bto exactly 1 uses the narrower offsets; every other value uses the
+                ' Here only YousiBairitu exactly 1 uses the narrower offsets; every other value uses the
                 ' wide ones.
-                If bto = 1 Then
+                If YousiBairitu = 1 Then
                     saEffectSString = ma.mh.PLeft + 90 - textSize.Width / 2
                 Else
                     saEffectSString = ma.mh.PLeft + 180 - textSize.Width / 2
@@ -206,7 +206,7 @@ Partial Class insatu
                 g.DrawString(btv, gothicFont, System.Drawing.Brushes.Black, saEffectSString, saEffectSString1)
             Else
                 textSize = g.MeasureString(btv, gothicFont, 1000, strFormat)
-                If bto = 1 Then
+                If YousiBairitu = 1 Then
                     ' Right-aligned so the number ends at PLeft+175 or PLeft+385, on the first
                     ' header row.
                     saEffectSString = ma.mh.PLeft + 175 - textSize.Width

@@ -20,16 +20,16 @@ Partial Public Class insatu
         ' All coordinates below are millimetres, so every offset and width measured here is in mm.
         aa.PageUnit = GraphicsUnit.Millimeter
 
-        ' Margins shrink by one mm per step up to 5, so bpu 3 gives 17 mm; above 5 they stay
+        ' Margins shrink by one mm per step up to 5, so PrintableOffsetX 3 gives 17 mm; above 5 they stay
         ' fixed.
-        If bpu <= 5 Then
-            ma.mh.PLeft = 20 - bpu
+        If PrintableOffsetX <= 5 Then
+            ma.mh.PLeft = 20 - PrintableOffsetX
         Else
             ma.mh.PLeft = 15
         End If
 
-        If bpv <= 5 Then
-            ma.mh.PTop = 16 - bpv
+        If PrintableOffsetY <= 5 Then
+            ma.mh.PTop = 16 - PrintableOffsetY
         Else
             ma.mh.PTop = 11
         End If
@@ -71,7 +71,7 @@ Partial Public Class insatu
         ab = New Font(ma.mh.InsatuFont, ac, FontStyle.Regular) '使用するフォントの指定
 
         af = ma.mh.PLeft
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             ag = ma.mh.PTop - 5
         Else
             ag = ma.mh.PTop - 10
@@ -79,7 +79,7 @@ Partial Public Class insatu
         aa.DrawString(btv, ab, Brushes.Black, af, ag)
         btv = ma.mh.Komoku(0)
         af = ma.mh.PLeft
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             ag = ma.mh.PTop - 2
         Else
             ag = ma.mh.PTop - 7
@@ -89,7 +89,7 @@ Partial Public Class insatu
             If ma.mh.Komoku(7) <> "" Then
                 btv = ma.ml.sne() & ma.mh.Komoku(7)
                 af = ma.mh.PLeft
-                If bto = 1.4 Then
+                If YousiBairitu = 1.4 Then
                     ag = ma.mh.PTop + 1
                 Else
                     ag = ma.mh.PTop - 4
@@ -100,13 +100,13 @@ Partial Public Class insatu
                 btv = ma.ml.snf() & ma.mh.Komoku(4)
                 ' Without the Komoku(7) line this one moves up into its slot, leaving no gap.
                 If ma.mh.Komoku(7) <> "" Then
-                    If bto = 1.4 Then
+                    If YousiBairitu = 1.4 Then
                         ag = ma.mh.PTop + 4
                     Else
                         ag = ma.mh.PTop - 1
                     End If
                 Else
-                    If bto = 1.4 Then
+                    If YousiBairitu = 1.4 Then
                         ag = ma.mh.PTop + 1
                     Else
                         ag = ma.mh.PTop - 4
@@ -118,7 +118,7 @@ Partial Public Class insatu
         End If
         ' The watermark is drawn five times, 50 mm apart from PTop+40 to PTop+240, each centred on
         ' x 205 here or 105 below.
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             ac = 72 '印刷フォントサイズの指定
             ab.Dispose()
             ab = New Font(ma.ml.Ό(), ac, FontStyle.Bold)
@@ -169,28 +169,28 @@ Partial Public Class insatu
         ab = New Font(ma.mh.InsatuFont, ac, FontStyle.Regular) '使用するフォントの指定
         If Checkページ印刷.Checked Then
             ' A section start jumps the counter to that section's stored number, but only forward:
-            ' a stored number not above btg keeps normal counting.
-            If bpj = 31 And Check平面図.Checked And bth(1) > 0 And bth(1) > btg Then
-                btv = ma.ml.nsy() & bth(1)
-                btg = bth(1)
+            ' a stored number not above RunningPageNo keeps normal counting.
+            If bpj = 31 And Check平面図.Checked And SectionStartPage(1) > 0 And SectionStartPage(1) > RunningPageNo Then
+                btv = ma.ml.nsy() & SectionStartPage(1)
+                RunningPageNo = SectionStartPage(1)
             Else
-                If bpj = 32 And Check金物一覧表.Checked And Check平面図金物.Checked And bth(30) + 1 > 0 And bth(30) + 1 > btg Then
-                    btv = ma.ml.nsy() & bth(30) + 1
-                    btg = bth(30) + 1
+                If bpj = 32 And Check金物一覧表.Checked And Check平面図金物.Checked And SectionStartPage(30) + 1 > 0 And SectionStartPage(30) + 1 > RunningPageNo Then
+                    btv = ma.ml.nsy() & SectionStartPage(30) + 1
+                    RunningPageNo = SectionStartPage(30) + 1
                 Else
-                    If bpj = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked And bth(30) + 1 > 0 And bth(30) + 1 > btg Then
-                        btv = ma.ml.nsy() & bth(30) + 1
-                        btg = bth(30) + 1
+                    If bpj = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked And SectionStartPage(30) + 1 > 0 And SectionStartPage(30) + 1 > RunningPageNo Then
+                        btv = ma.ml.nsy() & SectionStartPage(30) + 1
+                        RunningPageNo = SectionStartPage(30) + 1
                     Else
                         ' With a cover page, or a start number that is empty or not above 0, the
-                        ' counter prints unchanged; otherwise btg 1 with start 5 prints 5, and Fix
+                        ' counter prints unchanged; otherwise RunningPageNo 1 with start 5 prints 5, and Fix
                         ' turns 3.7 into 3.
                         If Check表紙.Checked Then
-                            btv = ma.ml.nsy() & btg
+                            btv = ma.ml.nsy() & RunningPageNo
                         ElseIf Fix(Val(Text印刷開始番号.Text)) <= 0 Then
-                            btv = ma.ml.nsy() & btg
+                            btv = ma.ml.nsy() & RunningPageNo
                         Else
-                            btv = ma.ml.nsy() & btg + Fix(Val(Text印刷開始番号.Text)) - 1
+                            btv = ma.ml.nsy() & RunningPageNo + Fix(Val(Text印刷開始番号.Text)) - 1
                         End If
                     End If
                 End If
@@ -198,14 +198,14 @@ Partial Public Class insatu
 
             ' The counter advances after every page, including one that just jumped, so the next
             ' page follows the number drawn.
-            btg = btg + 1
+            RunningPageNo = RunningPageNo + 1
 
             If Check頁印刷中央下.Checked Then
                 btv = btv & ma.ml.nsz()
                 ai = aa.MeasureString(btv, ab, 1000, ah)
-                ' Only a bto of exactly 1 uses the narrow positions; any other value uses the wide
+                ' Only a YousiBairitu of exactly 1 uses the narrow positions; any other value uses the wide
                 ' ones.
-                If bto = 1 Then
+                If YousiBairitu = 1 Then
                     af = ma.mh.PLeft + 90 - (ai.Width / 2)
                 Else
                     af = ma.mh.PLeft + 180 - (ai.Width / 2)
@@ -215,7 +215,7 @@ Partial Public Class insatu
                 aa.DrawString(btv, ab, Brushes.Black, af, ag)
             Else
                 ai = aa.MeasureString(btv, ab, 1000, ah)
-                If bto = 1 Then
+                If YousiBairitu = 1 Then
                     ' Subtracting the width right-aligns the number at PLeft+175.
                     af = ma.mh.PLeft + 175 - ai.Width '表示位置の計算
                 Else

@@ -72,26 +72,26 @@ Partial Public Class insatu
         bpr = mh.PTop + 6
 
 ' Re-entered through GoTo when the second half of a split table fits below the first on the same
-' page. bqg, bqi and bqj are fields, so a split begun here carries over to the next call while bqg
+' page. bqg, SplitTableColumnOffset and bqj are fields, so a split begun here carries over to the next call while bqg
 ' stays 1.
 PageChange:
-        bqh = mh.HyoList1Count
-        If bqh < 26 And bqg = 0 Then
-            bqi = 0
+        SplitTableLastColumn = mh.HyoList1Count
+        If SplitTableLastColumn < 26 And bqg = 0 Then
+            SplitTableColumnOffset = 0
             bqj = True
-        ElseIf bqh >= 26 And bqg = 0 Then
+        ElseIf SplitTableLastColumn >= 26 And bqg = 0 Then
             ' First half of a wide table. With 31 columns, Fix(15.5 + 0.6) = 16, so columns 1 to
             ' 16 print here and bqg = 1 marks that a second half is pending.
-            bqh = Fix(bqh / 2 + 0.6)
-            bqi = 0
+            SplitTableLastColumn = Fix(SplitTableLastColumn / 2 + 0.6)
+            SplitTableColumnOffset = 0
             bqg = 1
-        ElseIf bqh >= 26 And bqh < 51 And bqg = 1 Then
+        ElseIf SplitTableLastColumn >= 26 And SplitTableLastColumn < 51 And bqg = 1 Then
             bqj = True
             bqg = 0
-            ' Second half: columns bqi+1 to bqh. With 31 columns, bqi = 16, so columns 17 to 31
+            ' Second half: columns SplitTableColumnOffset+1 to SplitTableLastColumn. With 31 columns, SplitTableColumnOffset = 16, so columns 17 to 31
             ' print. BBB stays 16 so both halves share the same column width.
-            bqi = Fix(bqh / 2 + 0.6)
-            BBB = Fix(bqh / 2 + 0.6)
+            SplitTableColumnOffset = Fix(SplitTableLastColumn / 2 + 0.6)
+            BBB = Fix(SplitTableLastColumn / 2 + 0.6)
             ' Width budget is 165 units: one 15-unit label column plus 15 units per data column.
             ' With 16 columns, Sizeyoko = 165 / 255 ≈ 0.647.
             Sizeyoko = 165 / (15 + 15 * BBB)
@@ -100,13 +100,13 @@ PageChange:
 
         ' Below 11 columns the scale stays 1 and 10 column lines are always drawn, so 15 + 10 × 15
         ' fills exactly 165.
-        If bqh < 11 Then
+        If SplitTableLastColumn < 11 Then
             BBB = 10
             Sizeyoko = 1
-        ElseIf bqh < 26 Then
-            BBB = bqh
-            Sizeyoko = 165 / (15 + 15 * bqh)
-        ElseIf bqh >= 26 Then
+        ElseIf SplitTableLastColumn < 26 Then
+            BBB = SplitTableLastColumn
+            Sizeyoko = 165 / (15 + 15 * SplitTableLastColumn)
+        ElseIf SplitTableLastColumn >= 26 Then
             BBB = 25
             Sizeyoko = 165 / 390
         End If
@@ -269,13 +269,13 @@ TextPass:
 
         ' Shading is filled before the marks, lines and text so that it does not cover them.
         If mh.Kaidate = 1 Then
-            For K3 = 1 + bqi To bqh
+            For K3 = 1 + SplitTableColumnOffset To SplitTableLastColumn
                 For LineNo = 1 To mh.HyoList2Count
                     If mh.ToshiHasira(K3, LineNo) = ml.lnv Then
                         Brs.Color = ColorTranslator.FromOle(RGB(208, 208, 208))
-                        ' Cell K3 starts (K3 - bqi) column widths from the left edge, because
+                        ' Cell K3 starts (K3 - SplitTableColumnOffset) column widths from the left edge, because
                         ' column 0 of the grid holds the row labels.
-                        F5(1) = mh.PLeft + (K3 - bqi) * 15 * Sizeyoko
+                        F5(1) = mh.PLeft + (K3 - SplitTableColumnOffset) * 15 * Sizeyoko
                         F5(2) = bpr + 6 + (LineNo - 1) * 10 * Sizetuc
                         F5(3) = 15 * Sizeyoko
                         F5(4) = 10 * Sizetuc
@@ -286,14 +286,14 @@ TextPass:
         End If
 
         If bpn = 1 Then
-            For K3 = 1 + bqi To bqh
+            For K3 = 1 + SplitTableColumnOffset To SplitTableLastColumn
                 For LineNo = 1 To mh.HyoList2Count
 
                     If mh.SumiHashira1(K3, LineNo) = ml.lnv Then
                         Pen0.Color = Color.Black
                         ' Rectangle inset one unit on each side of the cell: it starts at 16
                         ' instead of 15 and is 13 wide instead of 15.
-                        F5(1) = mh.PLeft + 16 * Sizeyoko + (K3 - bqi - 1) * 15 * Sizeyoko
+                        F5(1) = mh.PLeft + 16 * Sizeyoko + (K3 - SplitTableColumnOffset - 1) * 15 * Sizeyoko
                         F5(2) = bpr + 7 + (LineNo - 1) * 10 * Sizetuc
                         F5(3) = 13 * Sizeyoko
                         F5(4) = 8 * Sizetuc
@@ -303,11 +303,11 @@ TextPass:
                 Next LineNo
             Next K3
         ElseIf bpn = 2 Then
-            For K3 = 1 + bqi To bqh
+            For K3 = 1 + SplitTableColumnOffset To SplitTableLastColumn
                 For LineNo = 1 To mh.HyoList2Count
                     If mh.SumiHashira2(K3, LineNo) = ml.lnv Then
                         Pen0.Color = Color.Black
-                        F5(1) = mh.PLeft + 16 * Sizeyoko + (K3 - bqi - 1) * 15 * Sizeyoko
+                        F5(1) = mh.PLeft + 16 * Sizeyoko + (K3 - SplitTableColumnOffset - 1) * 15 * Sizeyoko
                         F5(2) = bpr + 7 + (LineNo - 1) * 10 * Sizetuc
                         F5(3) = 13 * Sizeyoko
                         F5(4) = 8 * Sizetuc
@@ -330,7 +330,7 @@ TextPass:
                 Next LineNo
             Next K3
 
-            For K3 = 1 + bqi To bqh
+            For K3 = 1 + SplitTableColumnOffset To SplitTableLastColumn
                 For LineNo = 1 To mh.HyoList2Count
                     ' A cell is crossed when any value falls in a band whose HDhyojiChk flag is 1.
                     ' The bands are (1.6,1.8], (1.8,2.8], (2.8,3.7], (3.7,4.7], (4.7,5.6] and
@@ -358,15 +358,15 @@ SkipSetugo1:
 
                     ' Two diagonals from corner to corner make an X over the cell. The cell rows
                     ' start 6 units below the table top, which is the height of the header band.
-                    F5(1) = mh.PLeft + 15 * Sizeyoko + (K3 - bqi - 1) * 15 * Sizeyoko
+                    F5(1) = mh.PLeft + 15 * Sizeyoko + (K3 - SplitTableColumnOffset - 1) * 15 * Sizeyoko
                     F5(2) = bpr + 6 + (LineNo - 1) * 10 * Sizetuc
-                    F5(3) = mh.PLeft + 15 * Sizeyoko + (K3 - bqi) * 15 * Sizeyoko
+                    F5(3) = mh.PLeft + 15 * Sizeyoko + (K3 - SplitTableColumnOffset) * 15 * Sizeyoko
                     F5(4) = bpr + 6 + LineNo * 10 * Sizetuc
                     oG6.DrawLine(Pen0, F5(1), F5(2), F5(3), F5(4))
 
-                    F5(1) = mh.PLeft + 15 * Sizeyoko + (K3 - bqi - 1) * 15 * Sizeyoko
+                    F5(1) = mh.PLeft + 15 * Sizeyoko + (K3 - SplitTableColumnOffset - 1) * 15 * Sizeyoko
                     F5(2) = bpr + 6 + LineNo * 10 * Sizetuc
-                    F5(3) = mh.PLeft + 15 * Sizeyoko + (K3 - bqi) * 15 * Sizeyoko
+                    F5(3) = mh.PLeft + 15 * Sizeyoko + (K3 - SplitTableColumnOffset) * 15 * Sizeyoko
                     F5(4) = bpr + 6 + (LineNo - 1) * 10 * Sizetuc
                     oG6.DrawLine(Pen0, F5(1), F5(2), F5(3), F5(4))
                 Next LineNo
@@ -378,7 +378,7 @@ SkipSetugo1:
                 Next
             Next
 
-            For K3 = 1 + bqi To bqh
+            For K3 = 1 + SplitTableColumnOffset To SplitTableLastColumn
                 For LineNo = 1 To mh.HyoList2Count
                     If mh.HDhyojiChk(5) = 1 And Val(mh.SetugoKekka2(K3 + 1, LineNo + 1)) > 5.6 Then
                         GoTo SkipSetugo2
@@ -398,15 +398,15 @@ SkipSetugo1:
 SkipSetugo2:
                     Pen0.Color = Color.Black
 
-                    F5(1) = mh.PLeft + 15 * Sizeyoko + (K3 - bqi - 1) * 15 * Sizeyoko
+                    F5(1) = mh.PLeft + 15 * Sizeyoko + (K3 - SplitTableColumnOffset - 1) * 15 * Sizeyoko
                     F5(2) = bpr + 6 + (LineNo - 1) * 10 * Sizetuc
-                    F5(3) = mh.PLeft + 15 * Sizeyoko + (K3 - bqi) * 15 * Sizeyoko
+                    F5(3) = mh.PLeft + 15 * Sizeyoko + (K3 - SplitTableColumnOffset) * 15 * Sizeyoko
                     F5(4) = bpr + 6 + LineNo * 10 * Sizetuc
                     oG6.DrawLine(Pen0, F5(1), F5(2), F5(3), F5(4))
 
-                    F5(1) = mh.PLeft + 15 * Sizeyoko + (K3 - bqi - 1) * 15 * Sizeyoko
+                    F5(1) = mh.PLeft + 15 * Sizeyoko + (K3 - SplitTableColumnOffset - 1) * 15 * Sizeyoko
                     F5(2) = bpr + 6 + LineNo * 10 * Sizetuc
-                    F5(3) = mh.PLeft + 15 * Sizeyoko + (K3 - bqi) * 15 * Sizeyoko
+                    F5(3) = mh.PLeft + 15 * Sizeyoko + (K3 - SplitTableColumnOffset) * 15 * Sizeyoko
                     F5(4) = bpr + 6 + (LineNo - 1) * 10 * Sizetuc
                     oG6.DrawLine(Pen0, F5(1), F5(2), F5(3), F5(4))
                 Next LineNo
@@ -421,7 +421,7 @@ SkipSetugo2:
         bpr = bpr + 3
 
         If mh.HyoList1Count <> 0 Then
-            For K3 = 1 + bqi To bqh
+            For K3 = 1 + SplitTableColumnOffset To SplitTableLastColumn
                 If My.Forms.maincad.任意軸名ToolStripMenuItem.Checked Then
                     ' The number after the first character of the axis text is matched against
                     ' SinData column 9 for entries of kind 1. The last match wins.
@@ -461,9 +461,9 @@ SkipSetugo2:
                     End If
                 End If
                 sizeT = oG6.MeasureString(bpq, CHKFont, 3000, sf)
-                ' Centres the text in cell K3: its centre is at (K3 - bqi) × 15 × Sizeyoko + 7.5 ×
+                ' Centres the text in cell K3: its centre is at (K3 - SplitTableColumnOffset) × 15 × Sizeyoko + 7.5 ×
                 ' Sizeyoko from PLeft.
-                TextX = mh.PLeft + (K3 - bqi + 1) * 15 * Sizeyoko - (sizeT.Width + 15 * Sizeyoko) / 2
+                TextX = mh.PLeft + (K3 - SplitTableColumnOffset + 1) * 15 * Sizeyoko - (sizeT.Width + 15 * Sizeyoko) / 2
                 TextY = bpr - sizeT.Height / 2
                 oG6.DrawString(bpq, CHKFont, Brushes.Black, TextX, TextY)
             Next
@@ -515,7 +515,7 @@ SkipSetugo2:
             oG6.DrawString(bpq, CHKFont, Brushes.Black, TextX, TextY)
 
             If mh.HyoList1Count <> 0 Then
-                For K3 = 1 + bqi To bqh
+                For K3 = 1 + SplitTableColumnOffset To SplitTableLastColumn
                     If bpn = 1 Then
                         bpq = mh.Hyo3Kekka1(K3 + 1, LineNo + 1)
                     ElseIf bpn = 2 Then
@@ -526,7 +526,7 @@ SkipSetugo2:
                         bpq = ml.man
                     End If
                     sizeT = oG6.MeasureString(bpq, CHKFont, 3000, sf)
-                    TextX = mh.PLeft + (K3 - bqi + 1) * 15 * Sizeyoko - (sizeT.Width + 15 * Sizeyoko) / 2
+                    TextX = mh.PLeft + (K3 - SplitTableColumnOffset + 1) * 15 * Sizeyoko - (sizeT.Width + 15 * Sizeyoko) / 2
                     TextY = bpr - sizeT.Height / 2
                     oG6.DrawString(bpq, CHKFont, Brushes.Black, TextX, TextY)
                 Next
@@ -535,7 +535,7 @@ SkipSetugo2:
             bpr = bpr + 4 * Sizetuc
 
             If mh.HyoList1Count <> 0 Then
-                For K3 = 1 + bqi To bqh
+                For K3 = 1 + SplitTableColumnOffset To SplitTableLastColumn
                     If bpn = 1 Then
                         ' No value is printed where the result text is empty or its first
                         ' character equals ml.luy.
@@ -557,7 +557,7 @@ SkipSetugo2:
                     End If
                     sizeT = oG6.MeasureString(bpq, CHKFont, 3000, sf)
                     ' Right-aligns the value 3 × Sizeyoko inside the cell's right border.
-                    TextX = mh.PLeft + (K3 - bqi + 1) * 15 * Sizeyoko - 3 * Sizeyoko - sizeT.Width
+                    TextX = mh.PLeft + (K3 - SplitTableColumnOffset + 1) * 15 * Sizeyoko - 3 * Sizeyoko - sizeT.Width
                     TextY = bpr - sizeT.Height / 2
                     oG6.DrawString(bpq, CHKFont, Brushes.Black, TextX, TextY)
                 Next

@@ -153,7 +153,7 @@ Partial Public Class insatu
         g.DrawString(btV, myfont, Brushes.Black, xx, yy)
         bqx = bqx + 3
         ' The centre divider starts below the title band, so the title spans the full width.
-        bqz = bqx
+        ColumnLineTopY = bqx
         '');線
         g.DrawLine(myPen, mh.PLeft, bqx, mh.PLeft + 181, bqx)
         myPen.Width = 0.1
@@ -1144,7 +1144,7 @@ SkipInsatu4:
         '');線
 
 
-        g.DrawLine(myPen, mh.PLeft + 91, bqz, mh.PLeft + 91, bqx)
+        g.DrawLine(myPen, mh.PLeft + 91, ColumnLineTopY, mh.PLeft + 91, bqx)
         g.DrawLine(myPen, mh.PLeft, bqy, mh.PLeft, bqx)
         g.DrawLine(myPen, mh.PLeft + 181, bqy, mh.PLeft + 181, bqx)
         g.DrawLine(myPen, mh.PLeft, bqx, mh.PLeft + 181, bqx)

@@ -152,9 +152,9 @@ Partial Public Class insatu
         p5 = bqx - (zSize2.Height / 2)
         sg1.DrawString(btv, FontBase, Brushes.Black, p1, p5)
         bqx = bqx + 3
-        ' bqz is taken below the section 1 heading, so the centre divider does not cut through the
+        ' ColumnLineTopY is taken below the section 1 heading, so the centre divider does not cut through the
         ' heading.
-        bqz = bqx
+        ColumnLineTopY = bqx
         PenBlack.Width = 0.3
         sg1.DrawLine(PenBlack, ma.mh.PLeft, bqx, ma.mh.PLeft + 181, bqx)
         PenBlack.Width = 0.1
@@ -1215,7 +1215,7 @@ Row4:
         ' The centre divider at +91 separates the two directions. Each right-hand column is
         ' anchored 90 or 91 to the right of its left-hand twin, for example 35 and 126, or 76 and
         ' 167.
-        sg1.DrawLine(PenBlack, ma.mh.PLeft + 91, bqz, ma.mh.PLeft + 91, bqx)
+        sg1.DrawLine(PenBlack, ma.mh.PLeft + 91, ColumnLineTopY, ma.mh.PLeft + 91, bqx)
         sg1.DrawLine(PenBlack, ma.mh.PLeft, bqy, ma.mh.PLeft, bqx)
         sg1.DrawLine(PenBlack, ma.mh.PLeft + 181, bqy, ma.mh.PLeft + 181, bqx)
         sg1.DrawLine(PenBlack, ma.mh.PLeft, bqx, ma.mh.PLeft + 181, bqx)

@@ -6,7 +6,7 @@ Partial Public Class insatu
 
     ''' <summary>
     ''' Draws one calculation table per storey, j = 1 to Kaidate + 1, and stores the final ratios in
-    ''' bov(j) and bow(j). Any runtime error jumps to ErrHandler. Tables already drawn stay on the
+    ''' BalanceJusokuRituX(j) and BalanceJusokuRituY(j). Any runtime error jumps to ErrHandler. Tables already drawn stay on the
     ''' page, and later storeys are skipped.
     ''' </summary>
     Private Sub バランス描画(ByVal g As Graphics)
@@ -360,7 +360,7 @@ Partial Public Class insatu
 
             '小数点第２位まで算出し、値を表示
 
-            bov(j) = Fix((ss1 / sa1 * 100) + 0.9) / 100
+            BalanceJusokuRituX(j) = Fix((ss1 / sa1 * 100) + 0.9) / 100
             Kaiy = Format(Fix((ss1 / sa1 * 100) + 0.9) / 100, ma.ml.kfa())
             Kaiy += ma.ml.luy()
 
@@ -377,8 +377,8 @@ Partial Public Class insatu
             g.DrawString(Kaiy, objF, Brushes.Black, work1, wk_y - size.Height / 2)  ' 文字列の描画
 
 
-            ' Same rounding as bov(j), applied to the second direction.
-            bow(j) = Fix((ss2 / sa2 * 100) + 0.9) / 100
+            ' Same rounding as BalanceJusokuRituX(j), applied to the second direction.
+            BalanceJusokuRituY(j) = Fix((ss2 / sa2 * 100) + 0.9) / 100
             Kaiy = Format(Fix((ss2 / sa2 * 100) + 0.9) / 100, ma.ml.kfa())
             Kaiy += ma.ml.luy()
 

@@ -30,10 +30,10 @@ Partial Public Class insatu
         Dim x, y As Single
         Dim sf As New StringFormat
 
-        ' Worked example: brh 2 gives 600 / 3 = 200, and when bto is 1.4 this becomes Fix(200 /
+        ' Worked example: PlanScale 2 gives 600 / 3 = 200, and when YousiBairitu is 1.4 this becomes Fix(200 /
         ' 1.4) = 142.
-        fontSize = 600 / (1 + brh)
-        If bto = 1.4 Then
+        fontSize = 600 / (1 + PlanScale)
+        If YousiBairitu = 1.4 Then
             fontSize = Fix(fontSize / 1.4)
         End If
 
@@ -84,11 +84,11 @@ Partial Public Class insatu
                 End If
                 sz = g.MeasureString(btv, fnt, 2000, sf)
                 ' Positions always come from Hyo3Kekka1, even for bpn 2. The label sits 70 to the
-                ' right and 100 off the joint along y (80 when bto is 1.4), and the N-value 300
+                ' right and 100 off the joint along y (80 when YousiBairitu is 1.4), and the N-value 300
                 ' (220). y is negated to match the flipped axis.
                 x = Int(Val(ma.mh.Hyo3Kekka1(i + 2, 0)) + 70)
                 y = -Int(Val(ma.mh.Hyo3Kekka1(0, j + 2)) - 100)
-                If bto = 1.4 Then
+                If YousiBairitu = 1.4 Then
                     y = -Int(Val(ma.mh.Hyo3Kekka1(0, j + 2)) - 80)
                 End If
                 g.DrawString(btv, fnt, brush, x, y)
@@ -118,7 +118,7 @@ Partial Public Class insatu
                     sz = g.MeasureString(btv, fnt, 2000, sf)
                     x = Int(Val(ma.mh.Hyo3Kekka1(i + 2, 0)) + 70)
                     y = -Int(Val(ma.mh.Hyo3Kekka1(0, j + 2)) - 300)
-                    If bto = 1.4 Then
+                    If YousiBairitu = 1.4 Then
                         y = -Int(Val(ma.mh.Hyo3Kekka1(0, j + 2)) - 220)
                     End If
                     g.DrawString(btv, fnt, brush, x, y)

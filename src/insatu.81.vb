@@ -29,7 +29,7 @@ Partial Public Class insatu
         fontSize = 12
         fnt.Dispose()
         fnt = New Font(mh.InsatuFont, fontSize, FontStyle.Regular)
-        ' btv, bqx, bqy, bqz, bra, brb, brc, bor, bos, bot and bou are not locals of this method.
+        ' btv, bqx, bqy, ColumnLineTopY, bra, brb, brc, WrappedTextLines, WrappedLineCount, WrapByteWidth and WrapSourceText are not locals of this method.
         ' The values left in them here are still there after it returns.
         btv = ml.Λу()
         ' A layout width of 5000 keeps the text to one line while measuring, so sz.Width is the
@@ -320,9 +320,9 @@ Partial Public Class insatu
 
 
         bqx = bqx + 2.5
-        ' bqz marks the top of the load rows. The rules at 40, 80, 120 and 140 are drawn down from
+        ' ColumnLineTopY marks the top of the load rows. The rules at 40, 80, 120 and 140 are drawn down from
         ' it once the table is complete.
-        bqz = bqx
+        ColumnLineTopY = bqx
         linePen.Width = 0.3
         g.DrawLine(linePen, mh.PLeft, bqx, mh.PLeft + 180, bqx)
 
@@ -388,7 +388,7 @@ Partial Public Class insatu
 
         bqx = bqx + 2.5
         ' Rules in these rows stop at 140, so the cells right of 140 are not closed off between
-        ' rows. The rule at 140 itself is drawn later from bqz.
+        ' rows. The rule at 140 itself is drawn later from ColumnLineTopY.
         g.DrawLine(linePen, mh.PLeft, bqx, mh.PLeft + 140, bqx)
 
         bqx = bqx + 2.5
@@ -1102,7 +1102,7 @@ Partial Public Class insatu
         g.DrawLine(linePen, mh.PLeft, bqx, mh.PLeft + 180, bqx)
         ' Inner column rules are drawn now that the bottom is known. The rule at 40 runs from the
         ' top of the load rows, the rule at 60 only across the rows since bra.
-        g.DrawLine(linePen, mh.PLeft + 40, bqz, mh.PLeft + 40, bqx)
+        g.DrawLine(linePen, mh.PLeft + 40, ColumnLineTopY, mh.PLeft + 40, bqx)
         g.DrawLine(linePen, mh.PLeft + 60, bra, mh.PLeft + 60, bqx)
 
         bqx = bqx + 2.5
@@ -1185,11 +1185,11 @@ Partial Public Class insatu
         g.DrawLine(linePen, mh.PLeft + 180, bqy, mh.PLeft + 180, bqx)
 
         ' The heavier rule at 80 divides the left half of the table from the right half.
-        g.DrawLine(linePen, mh.PLeft + 80, bqz, mh.PLeft + 80, bqx)
+        g.DrawLine(linePen, mh.PLeft + 80, ColumnLineTopY, mh.PLeft + 80, bqx)
 
         linePen.Width = 0.1
-        g.DrawLine(linePen, mh.PLeft + 120, bqz, mh.PLeft + 120, bqx)
-        g.DrawLine(linePen, mh.PLeft + 140, bqz, mh.PLeft + 140, bqx)
+        g.DrawLine(linePen, mh.PLeft + 120, ColumnLineTopY, mh.PLeft + 120, bqx)
+        g.DrawLine(linePen, mh.PLeft + 140, ColumnLineTopY, mh.PLeft + 140, bqx)
         ' Starts at brb, so the split at 160 exists only in the rows from that point down.
         g.DrawLine(linePen, mh.PLeft + 160, brb, mh.PLeft + 160, bqx)
 
@@ -1374,9 +1374,9 @@ Partial Public Class insatu
 
 
         bqx = bqx + 2.5
-        ' bqz, and bra just below, mark the tops of the rules at 40 and 110 drawn when this table
+        ' ColumnLineTopY, and bra just below, mark the tops of the rules at 40 and 110 drawn when this table
         ' is closed.
-        bqz = bqx
+        ColumnLineTopY = bqx
         g.DrawLine(linePen, mh.PLeft, bqx, mh.PLeft + 180, bqx)
 
         bqx = bqx + 2.5
@@ -1716,7 +1716,7 @@ Partial Public Class insatu
         g.DrawLine(linePen, mh.PLeft, bqx, mh.PLeft + 180, bqx)
 
         linePen.Width = 0.1
-        g.DrawLine(linePen, mh.PLeft + 40, bqz, mh.PLeft + 40, bqx)
+        g.DrawLine(linePen, mh.PLeft + 40, ColumnLineTopY, mh.PLeft + 40, bqx)
         ' The rule at 110 starts at bra, below the spanning heading row, so that heading stays one
         ' cell from 40 to 180.
         g.DrawLine(linePen, mh.PLeft + 110, bra, mh.PLeft + 110, bqx)
@@ -1729,7 +1729,7 @@ Partial Public Class insatu
         g.DrawString(btv, fnt, Brushes.Black, x, y)
 
         bqx = bqx + 2.5
-        bqz = bqx
+        ColumnLineTopY = bqx
         g.DrawLine(linePen, mh.PLeft, bqx, mh.PLeft + 180, bqx)
 
         bqx = bqx + 2.5
@@ -1854,8 +1854,8 @@ Partial Public Class insatu
         g.DrawLine(linePen, mh.PLeft + 180, bqy, mh.PLeft + 180, bqx)
 
         linePen.Width = 0.1
-        g.DrawLine(linePen, mh.PLeft + 40, bqz, mh.PLeft + 40, bqx)
-        g.DrawLine(linePen, mh.PLeft + 110, bqz, mh.PLeft + 110, bqx)
+        g.DrawLine(linePen, mh.PLeft + 40, ColumnLineTopY, mh.PLeft + 40, bqx)
+        g.DrawLine(linePen, mh.PLeft + 110, ColumnLineTopY, mh.PLeft + 110, bqx)
         ' brc keeps the bottom of this table, and the formula notes are positioned from it.
         brc = bqx
 
@@ -1877,7 +1877,7 @@ Partial Public Class insatu
             g.DrawString(btv, fnt, Brushes.Black, x, y)
 
             bqx = bqx + 2.5
-            bqz = bqx
+            ColumnLineTopY = bqx
             g.DrawLine(linePen, mh.PLeft + 110, bqx, mh.PLeft + 180, bqx)
             bqx = bqx + 2.5
             btv = ml.pfc()
@@ -1962,7 +1962,7 @@ Partial Public Class insatu
             g.DrawLine(linePen, mh.PLeft + 110, bqy, mh.PLeft + 110, bqx)
             g.DrawLine(linePen, mh.PLeft + 180, bqy, mh.PLeft + 180, bqx)
             linePen.Width = 0.1
-            g.DrawLine(linePen, mh.PLeft + 150, bqz, mh.PLeft + 150, bqx)
+            g.DrawLine(linePen, mh.PLeft + 150, ColumnLineTopY, mh.PLeft + 150, bqx)
 
         End If
 
@@ -2498,19 +2498,19 @@ Partial Public Class insatu
             x = mh.PLeft + 10 - sz.Width / 2
             y = bqx - sz.Height / 2
             g.DrawString(btv, fnt, Brushes.Black, x, y)
-            bou = maincad.Text柱負担補足事項.Text
-            bot = 90
-            ' txtwidthcheck works through the shared variables: bou and bot are set just before the call,
-            ' and bor and bos are read right after it.
+            WrapSourceText = maincad.Text柱負担補足事項.Text
+            WrapByteWidth = 90
+            ' txtwidthcheck works through the shared variables: WrapSourceText and WrapByteWidth are set just before the call,
+            ' and WrappedTextLines and WrappedLineCount are read right after it.
             Call txtwidthcheck()
             ' At most five remark lines are printed. They sit 3.5 apart, so their offsets run 0 to
             ' 14 and the fixed box height of 16 below just holds them. Lines past the fifth are
             ' dropped.
-            If bos > 5 Then bos = 5
-            ' If bos is 0 or less, the loop draws nothing, but the heading and the box are still
+            If WrappedLineCount > 5 Then WrappedLineCount = 5
+            ' If WrappedLineCount is 0 or less, the loop draws nothing, but the heading and the box are still
             ' drawn. Lines are measured with a layout width of 1000 here, not 5000.
-            For i = 1 To bos
-                btv = bor(i - 1)
+            For i = 1 To WrappedLineCount
+                btv = WrappedTextLines(i - 1)
                 sz = g.MeasureString(btv, fnt, 1000, fmt)
                 x = mh.PLeft + 25
                 y = bqx + 3.5 * (i - 1) - sz.Height / 2

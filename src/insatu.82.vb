@@ -3,7 +3,7 @@ Partial Public Class insatu
 
     ''' <summary>
     ''' Draws the column check page onto aa in one pass, moving a running y cursor, bqx, down the
-    ''' page. bqy, bqz and bra hold the tops of the current box, sub-table and section, so vertical
+    ''' page. bqy, ColumnLineTopY and bra hold the tops of the current box, sub-table and section, so vertical
     ''' rules can be drawn once the bottom is known. Every x is an offset from ma.mh.PLeft across a
     ''' table 180 units wide.
     ''' </summary>
@@ -63,7 +63,7 @@ Partial Public Class insatu
         aa.DrawString(btv, myFont, Brushes.Black, x, y)
         bqx = bqx + 2
         '柱耐力
-        bqz = bqx
+        ColumnLineTopY = bqx
         aa.DrawLine(myPen, ma.mh.PLeft, bqx, ma.mh.PLeft + 180, bqx)
         myPen.Width = 0.1
         bqx = bqx + 2
@@ -482,7 +482,7 @@ Partial Public Class insatu
         bqx = bqx + 2
         myPen.Width = 0.3
         aa.DrawLine(myPen, ma.mh.PLeft, bqx, ma.mh.PLeft + 180, bqx)
-        aa.DrawLine(myPen, ma.mh.PLeft + 90, bqz, ma.mh.PLeft + 90, bqx)
+        aa.DrawLine(myPen, ma.mh.PLeft + 90, ColumnLineTopY, ma.mh.PLeft + 90, bqx)
         myPen.Width = 0.1
         aa.DrawLine(myPen, ma.mh.PLeft + 40, bra, ma.mh.PLeft + 40, bqx)
         bqx = bqx + 2
@@ -493,7 +493,7 @@ Partial Public Class insatu
         y = bqx - rect.Height / 2
         aa.DrawString(btv, myFont, Brushes.Black, x, y)
         bqx = bqx + 2
-        bqz = bqx
+        ColumnLineTopY = bqx
         aa.DrawLine(myPen, ma.mh.PLeft, bqx, ma.mh.PLeft + 180, bqx)
         bqx = bqx + 2
         btv = ma.ml.sow()
@@ -611,9 +611,9 @@ Partial Public Class insatu
         aa.DrawLine(myPen, ma.mh.PLeft, bqy, ma.mh.PLeft, bqx)
         aa.DrawLine(myPen, ma.mh.PLeft + 180, bqy, ma.mh.PLeft + 180, bqx)
         myPen.Width = 0.1
-        aa.DrawLine(myPen, ma.mh.PLeft + 40, bqz, ma.mh.PLeft + 40, bqx)
-        aa.DrawLine(myPen, ma.mh.PLeft + 65, bqz, ma.mh.PLeft + 65, bqx)
-        aa.DrawLine(myPen, ma.mh.PLeft + 90, bqz, ma.mh.PLeft + 90, bqx)
+        aa.DrawLine(myPen, ma.mh.PLeft + 40, ColumnLineTopY, ma.mh.PLeft + 40, bqx)
+        aa.DrawLine(myPen, ma.mh.PLeft + 65, ColumnLineTopY, ma.mh.PLeft + 65, bqx)
+        aa.DrawLine(myPen, ma.mh.PLeft + 90, ColumnLineTopY, ma.mh.PLeft + 90, bqx)
         bqx = bqx + 4
         If Check柱小径数式有.Checked Then
             myFontsize = 7
@@ -841,7 +841,7 @@ L2:
             aa.DrawString(btv, myFont, Brushes.Black, x, y)
         End If
         bqx = bqx + 2
-        bqz = bqx
+        ColumnLineTopY = bqx
         aa.DrawLine(myPen, ma.mh.PLeft, bqx, ma.mh.PLeft + 180, bqx)
         '項目
         bqx = bqx + 2
@@ -1161,15 +1161,15 @@ L2:
         myPen.Width = 0.3
         aa.DrawLine(myPen, ma.mh.PLeft, bqx, ma.mh.PLeft + 180, bqx)
         myPen.Width = 0.1
-        ' These dividers start from bqz and cut through the header, apart from the one at 15. The
+        ' These dividers start from ColumnLineTopY and cut through the header, apart from the one at 15. The
         ' text positions 5, 12.5, 18, 63, 93, 142.5 and 167.5 depend on these dividers at 10, 15,
         ' 60, 90, 130 and 155.
-        aa.DrawLine(myPen, ma.mh.PLeft + 10, bqz, ma.mh.PLeft + 10, bqx)
+        aa.DrawLine(myPen, ma.mh.PLeft + 10, ColumnLineTopY, ma.mh.PLeft + 10, bqx)
         aa.DrawLine(myPen, ma.mh.PLeft + 15, bra, ma.mh.PLeft + 15, bqx)
-        aa.DrawLine(myPen, ma.mh.PLeft + 60, bqz, ma.mh.PLeft + 60, bqx)
-        aa.DrawLine(myPen, ma.mh.PLeft + 90, bqz, ma.mh.PLeft + 90, bqx)
-        aa.DrawLine(myPen, ma.mh.PLeft + 130, bqz, ma.mh.PLeft + 130, bqx)
-        aa.DrawLine(myPen, ma.mh.PLeft + 155, bqz, ma.mh.PLeft + 155, bqx)
+        aa.DrawLine(myPen, ma.mh.PLeft + 60, ColumnLineTopY, ma.mh.PLeft + 60, bqx)
+        aa.DrawLine(myPen, ma.mh.PLeft + 90, ColumnLineTopY, ma.mh.PLeft + 90, bqx)
+        aa.DrawLine(myPen, ma.mh.PLeft + 130, ColumnLineTopY, ma.mh.PLeft + 130, bqx)
+        aa.DrawLine(myPen, ma.mh.PLeft + 155, ColumnLineTopY, ma.mh.PLeft + 155, bqx)
         bqx = bqx + 2
         myFont.Dispose()
         myFont = New Font(ma.ml.ntc(), 7, FontStyle.Regular)
@@ -1186,7 +1186,7 @@ L2:
         myFont = New Font(ma.mh.InsatuFont, 9, FontStyle.Regular)
         '1階負担座屈
         bqx = bqx + 2
-        bqz = bqx
+        ColumnLineTopY = bqx
         aa.DrawLine(myPen, ma.mh.PLeft, bqx, ma.mh.PLeft + 180, bqx)
         bqx = bqx + 2
         btv = ma.ml.lmh()
@@ -1524,12 +1524,12 @@ L2:
         aa.DrawLine(myPen, ma.mh.PLeft, bqy, ma.mh.PLeft, bqx)
         aa.DrawLine(myPen, ma.mh.PLeft + 180, bqy, ma.mh.PLeft + 180, bqx)
         myPen.Width = 0.1
-        aa.DrawLine(myPen, ma.mh.PLeft + 10, bqz, ma.mh.PLeft + 10, bqx)
+        aa.DrawLine(myPen, ma.mh.PLeft + 10, ColumnLineTopY, ma.mh.PLeft + 10, bqx)
         aa.DrawLine(myPen, ma.mh.PLeft + 15, bra, ma.mh.PLeft + 15, bqx)
-        aa.DrawLine(myPen, ma.mh.PLeft + 48, bqz, ma.mh.PLeft + 48, bqx)
-        aa.DrawLine(myPen, ma.mh.PLeft + 81, bqz, ma.mh.PLeft + 81, bqx)
-        aa.DrawLine(myPen, ma.mh.PLeft + 114, bqz, ma.mh.PLeft + 114, bqx)
-        aa.DrawLine(myPen, ma.mh.PLeft + 147, bqz, ma.mh.PLeft + 147, bqx)
+        aa.DrawLine(myPen, ma.mh.PLeft + 48, ColumnLineTopY, ma.mh.PLeft + 48, bqx)
+        aa.DrawLine(myPen, ma.mh.PLeft + 81, ColumnLineTopY, ma.mh.PLeft + 81, bqx)
+        aa.DrawLine(myPen, ma.mh.PLeft + 114, ColumnLineTopY, ma.mh.PLeft + 114, bqx)
+        aa.DrawLine(myPen, ma.mh.PLeft + 147, ColumnLineTopY, ma.mh.PLeft + 147, bqx)
         '振動規準
         bqx = bqx + 4
         ' Nine note lines at 3-unit spacing go at x 3, and when Kaidate is 1 nine more go at x 93.
@@ -1891,20 +1891,20 @@ L0:
             x = ma.mh.PLeft + 10 - rect.Width / 2
             y = bqx - rect.Height / 2
             aa.DrawString(btv, myFont, Brushes.Black, x, y)
-            bou = My.Forms.maincad.Text柱負担補足事項.Text
-            ' bou and bot are set before txtwidthcheck runs, and bos and bor are read only after it returns.
+            WrapSourceText = My.Forms.maincad.Text柱負担補足事項.Text
+            ' WrapSourceText and WrapByteWidth are set before txtwidthcheck runs, and WrappedLineCount and WrappedTextLines are read only after it returns.
             ' The order of these three steps must stay as it is.
-            bot = 90
+            WrapByteWidth = 90
             Call txtwidthcheck()
             ' The box below is a fixed 16 units tall, so no more than five remark lines are
             ' printed.
-            If bos > 5 Then
-                bos = 5
+            If WrappedLineCount > 5 Then
+                WrappedLineCount = 5
             End If
-            ' Draws bor(0) through bor(bos - 1). If bos is 0 or less the loop does not run, and
+            ' Draws WrappedTextLines(0) through WrappedTextLines(WrappedLineCount - 1). If WrappedLineCount is 0 or less the loop does not run, and
             ' the empty box is still drawn.
-            For i = 1 To bos
-                btv = bor(i - 1)
+            For i = 1 To WrappedLineCount
+                btv = WrappedTextLines(i - 1)
                 rect = aa.MeasureString(btv, myFont, 1000, myStringFormat)
                 x = ma.mh.PLeft + 25
                 ' Lines sit 3.5 units apart, so five lines are centred at bqx + 0, 3.5, 7, 10.5

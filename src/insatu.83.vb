@@ -8,7 +8,7 @@ Partial Public Class insatu
     ''' <summary>
     ''' Draws the column-load report onto aa from fixed offsets relative to mh.PLeft and mh.PTop,
     ''' with every table 180 units wide. The vertical cursor bqx and the saved row positions bqy,
-    ''' bqz and bra are not declared in this method, so their last values remain after it returns.
+    ''' ColumnLineTopY and bra are not declared in this method, so their last values remain after it returns.
     ''' Every value is read from maincad controls at print time.
     ''' </summary>
     Private Sub 柱小径描画3(ByVal aa As Graphics)
@@ -63,9 +63,9 @@ Partial Public Class insatu
         aa.DrawString(btv, bvw, Brushes.Black, bwb, bwc)
 
         bqx = bqx + 2.5
-        ' bqz marks the bottom of the heading row. The vertical lines drawn later from bqz start
+        ' ColumnLineTopY marks the bottom of the heading row. The vertical lines drawn later from ColumnLineTopY start
         ' here, so the header area is not crossed by them.
-        bqz = bqx
+        ColumnLineTopY = bqx
         aa.DrawLine(bwa, mh.PLeft, bqx, mh.PLeft + 180, bqx)
         bwa.Width = 0.1
 
@@ -141,7 +141,7 @@ Partial Public Class insatu
 
         bqx = bqx + 2.5
         ' bra is the rule under the two-line header. The vertical at +160 starts from here and not
-        ' from bqz, so it does not split the header cell.
+        ' from ColumnLineTopY, so it does not split the header cell.
         bra = bqx
         ' This rule stops at +160. The roof row's cell from +160 to +180 therefore has no top edge
         ' and stays open to the header above it.
@@ -362,10 +362,10 @@ Partial Public Class insatu
 
         bqx = bqx + 2.5
 
-        ' This vertical separates the first-floor and second-floor value columns only from bqz
+        ' This vertical separates the first-floor and second-floor value columns only from ColumnLineTopY
         ' down to this rule. The rows below use the full width from +40 to +80 for the load-area
         ' figure.
-        aa.DrawLine(bwa, mh.PLeft + 60, bqz, mh.PLeft + 60, bqx)
+        aa.DrawLine(bwa, mh.PLeft + 60, ColumnLineTopY, mh.PLeft + 60, bqx)
         aa.DrawLine(bwa, mh.PLeft, bqx, mh.PLeft + 180, bqx)
 
         bqx = bqx + 2.5
@@ -460,9 +460,9 @@ Partial Public Class insatu
         aa.DrawString(btv, bvw, Brushes.Black, bwb, bwc)
 
         bqx = bqx + 2.5
-        ' The +40 vertical is drawn only now, from bqz to the bottom of the load-area rows, after
+        ' The +40 vertical is drawn only now, from ColumnLineTopY to the bottom of the load-area rows, after
         ' the last row that needs it.
-        aa.DrawLine(bwa, mh.PLeft + 40, bqz, mh.PLeft + 40, bqx)
+        aa.DrawLine(bwa, mh.PLeft + 40, ColumnLineTopY, mh.PLeft + 40, bqx)
         aa.DrawLine(bwa, mh.PLeft, bqx, mh.PLeft + 180, bqx)
 
 
@@ -528,10 +528,10 @@ Partial Public Class insatu
         bqx = bqx + 2.5
         aa.DrawLine(bwa, mh.PLeft + 80, bqx, mh.PLeft + 180, bqx)
         ' These verticals are drawn after the last body row so they reach it. Those at +100 to
-        ' +140 start at bqz; the one at +160 starts at bra, under the header.
-        aa.DrawLine(bwa, mh.PLeft + 100, bqz, mh.PLeft + 100, bqx)
-        aa.DrawLine(bwa, mh.PLeft + 120, bqz, mh.PLeft + 120, bqx)
-        aa.DrawLine(bwa, mh.PLeft + 140, bqz, mh.PLeft + 140, bqx)
+        ' +140 start at ColumnLineTopY; the one at +160 starts at bra, under the header.
+        aa.DrawLine(bwa, mh.PLeft + 100, ColumnLineTopY, mh.PLeft + 100, bqx)
+        aa.DrawLine(bwa, mh.PLeft + 120, ColumnLineTopY, mh.PLeft + 120, bqx)
+        aa.DrawLine(bwa, mh.PLeft + 140, ColumnLineTopY, mh.PLeft + 140, bqx)
         aa.DrawLine(bwa, mh.PLeft + 160, bra, mh.PLeft + 160, bqx)
 
         ' Two steps with nothing drawn leave a 5-unit gap above the supported-load sub-table.
@@ -620,8 +620,8 @@ Partial Public Class insatu
         aa.DrawLine(bwa, mh.PLeft + 180, bqy, mh.PLeft + 180, bqx)
 
         ' The heavy vertical at +80 separates the left-hand input block from the load columns,
-        ' from bqz to the bottom.
-        aa.DrawLine(bwa, mh.PLeft + 80, bqz, mh.PLeft + 80, bqx)
+        ' from ColumnLineTopY to the bottom.
+        aa.DrawLine(bwa, mh.PLeft + 80, ColumnLineTopY, mh.PLeft + 80, bqx)
         bwa.Width = 0.1
         ' These thin verticals span only the supported-load sub-table, from bra down.
         aa.DrawLine(bwa, mh.PLeft + 130, bra, mh.PLeft + 130, bqx)
@@ -660,9 +660,9 @@ Partial Public Class insatu
             End If
 
             bqx = bqx + 2.5
-            ' bqz is reset to the header top of this table. Its verticals at +10, +60, +90, +130
+            ' ColumnLineTopY is reset to the header top of this table. Its verticals at +10, +60, +90, +130
             ' and +155 start here.
-            bqz = bqx
+            ColumnLineTopY = bqx
             aa.DrawLine(bwa, mh.PLeft, bqx, mh.PLeft + 180, bqx)
 
             bqx = bqx + 2.5
@@ -1039,14 +1039,14 @@ Partial Public Class insatu
             aa.DrawLine(bwa, mh.PLeft, bqx, mh.PLeft + 180, bqx)
             bwa.Width = 0.1
             ' Verticals are drawn after the last row so they reach it. The +10 line starts at the
-            ' header top bqz, while +15 starts under the header at bra, splitting the row labels
+            ' header top ColumnLineTopY, while +15 starts under the header at bra, splitting the row labels
             ' only in the body.
-            aa.DrawLine(bwa, mh.PLeft + 10, bqz, mh.PLeft + 10, bqx)
+            aa.DrawLine(bwa, mh.PLeft + 10, ColumnLineTopY, mh.PLeft + 10, bqx)
             aa.DrawLine(bwa, mh.PLeft + 15, bra, mh.PLeft + 15, bqx)
-            aa.DrawLine(bwa, mh.PLeft + 60, bqz, mh.PLeft + 60, bqx)
-            aa.DrawLine(bwa, mh.PLeft + 90, bqz, mh.PLeft + 90, bqx)
-            aa.DrawLine(bwa, mh.PLeft + 130, bqz, mh.PLeft + 130, bqx)
-            aa.DrawLine(bwa, mh.PLeft + 155, bqz, mh.PLeft + 155, bqx)
+            aa.DrawLine(bwa, mh.PLeft + 60, ColumnLineTopY, mh.PLeft + 60, bqx)
+            aa.DrawLine(bwa, mh.PLeft + 90, ColumnLineTopY, mh.PLeft + 90, bqx)
+            aa.DrawLine(bwa, mh.PLeft + 130, ColumnLineTopY, mh.PLeft + 130, bqx)
+            aa.DrawLine(bwa, mh.PLeft + 155, ColumnLineTopY, mh.PLeft + 155, bqx)
 
             bqx = bqx + 2.5
 
@@ -1067,9 +1067,9 @@ Partial Public Class insatu
             bvw = New Font(mh.InsatuFont, 9, FontStyle.Regular)
 
             bqx = bqx + 2.5
-            ' bqz is set to the top of the buckling table's header, where its column verticals
+            ' ColumnLineTopY is set to the top of the buckling table's header, where its column verticals
             ' start.
-            bqz = bqx
+            ColumnLineTopY = bqx
             aa.DrawLine(bwa, mh.PLeft, bqx, mh.PLeft + 180, bqx)
 
             bqx = bqx + 2.5
@@ -1477,15 +1477,15 @@ Partial Public Class insatu
             aa.DrawLine(bwa, mh.PLeft, bqy, mh.PLeft, bqx)
             aa.DrawLine(bwa, mh.PLeft + 180, bqy, mh.PLeft + 180, bqx)
             bwa.Width = 0.1
-            aa.DrawLine(bwa, mh.PLeft + 10, bqz, mh.PLeft + 10, bqx)
+            aa.DrawLine(bwa, mh.PLeft + 10, ColumnLineTopY, mh.PLeft + 10, bqx)
             aa.DrawLine(bwa, mh.PLeft + 15, bra, mh.PLeft + 15, bqx)
 
-            ' The column verticals start at bqz, so they run through the header as well as the
+            ' The column verticals start at ColumnLineTopY, so they run through the header as well as the
             ' body.
-            aa.DrawLine(bwa, mh.PLeft + 48, bqz, mh.PLeft + 48, bqx)
-            aa.DrawLine(bwa, mh.PLeft + 81, bqz, mh.PLeft + 81, bqx)
-            aa.DrawLine(bwa, mh.PLeft + 114, bqz, mh.PLeft + 114, bqx)
-            aa.DrawLine(bwa, mh.PLeft + 147, bqz, mh.PLeft + 147, bqx)
+            aa.DrawLine(bwa, mh.PLeft + 48, ColumnLineTopY, mh.PLeft + 48, bqx)
+            aa.DrawLine(bwa, mh.PLeft + 81, ColumnLineTopY, mh.PLeft + 81, bqx)
+            aa.DrawLine(bwa, mh.PLeft + 114, ColumnLineTopY, mh.PLeft + 114, bqx)
+            aa.DrawLine(bwa, mh.PLeft + 147, ColumnLineTopY, mh.PLeft + 147, bqx)
             ' A 5-unit gap separates the frame bottom from the first note line.
             bqx = bqx + 5
 
@@ -1916,19 +1916,19 @@ Partial Public Class insatu
                 bwc = bqx - bwf.Height / 2
                 aa.DrawString(btv, bvw, Brushes.Black, bwb, bwc)
 
-                bou = maincad.Text詳細柱負担補足事項.Text
-                bot = 90
-                ' txtwidthcheck() works on bou and bot. The loop below reads its result as bos lines in bor,
-                ' zero-based. Capping bos at 5 matches the fixed box height further down, so lines
-                ' beyond the fifth are never printed. When bos is 0 or less, the For loop runs no
+                WrapSourceText = maincad.Text詳細柱負担補足事項.Text
+                WrapByteWidth = 90
+                ' txtwidthcheck() works on WrapSourceText and WrapByteWidth. The loop below reads its result as WrappedLineCount lines in WrappedTextLines,
+                ' zero-based. Capping WrappedLineCount at 5 matches the fixed box height further down, so lines
+                ' beyond the fifth are never printed. When WrappedLineCount is 0 or less, the For loop runs no
                 ' times and only the heading and an empty box appear.
                 txtwidthcheck()
-                If bos > 5 Then
-                    bos = 5
+                If WrappedLineCount > 5 Then
+                    WrappedLineCount = 5
                 End If
 
-                For bvx = 1 To bos
-                    btv = bor(bvx - 1)
+                For bvx = 1 To WrappedLineCount
+                    btv = WrappedTextLines(bvx - 1)
                     bwf = aa.MeasureString(btv, bvw, 1000, bwe)
                     bwb = mh.PLeft + 25
                     ' Lines are 4 units apart, starting on the heading's centre line at bqx.

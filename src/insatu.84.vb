@@ -7,7 +7,7 @@ Partial Public Class insatu
     ''' and PTop. The tables are 180 wide, except the load-area table, which is 95. Rows go
     ''' top-down by moving bqx, and each row takes 5 units: 2.5 to the text centre, then 2.5 to
     ''' the rule under it. A row added without both steps pushes everything below it out of its
-    ''' frame. Sy, bqx, bqy, bqz and the remark fields are not declared here, so they are shared
+    ''' frame. Sy, bqx, bqy, ColumnLineTopY and the remark fields are not declared here, so they are shared
     ''' with the rest of the class, and bqx ends at the bottom of the last frame drawn.
     ''' </summary>
     Private Sub 柱小径描画4(ByVal aa As System.Drawing.Graphics)
@@ -241,9 +241,9 @@ Partial Public Class insatu
             PRN_vert = bqx - sizesiz.Height / 2
             aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
             bqx = bqx + 2.5
-            ' bqz marks the rule under the title row. The inner dividers start at bqz and the
+            ' ColumnLineTopY marks the rule under the title row. The inner dividers start at ColumnLineTopY and the
             ' side lines start at bqy, so the title row reads as one merged cell.
-            bqz = bqx
+            ColumnLineTopY = bqx
             aa.DrawLine(myPen, PLeft, bqx, PLeft + 180, bqx)
             bqx = bqx + 2.5
             Sy = ml.ΞЅ
@@ -529,21 +529,21 @@ Partial Public Class insatu
             End If
             bqx = bqx + 2.5
             ' The thick bottom rule is followed by the side lines from bqy. The inner dividers
-            ' run from bqz, so they skip the title row.
+            ' run from ColumnLineTopY, so they skip the title row.
             myPen.Width = 0.3
             aa.DrawLine(myPen, PLeft, bqx, PLeft + 180, bqx)
 
             aa.DrawLine(myPen, PLeft, bqy, PLeft, bqx)
             aa.DrawLine(myPen, PLeft + 180, bqy, PLeft + 180, bqx)
             myPen.Width = 0.1
-            aa.DrawLine(myPen, PLeft + 5, bqz, PLeft + 5, bqx)
-            aa.DrawLine(myPen, PLeft + 45, bqz, PLeft + 45, bqx)
-            aa.DrawLine(myPen, PLeft + 70, bqz, PLeft + 70, bqx)
-            aa.DrawLine(myPen, PLeft + 105, bqz, PLeft + 105, bqx)
-            aa.DrawLine(myPen, PLeft + 120, bqz, PLeft + 120, bqx)
-            aa.DrawLine(myPen, PLeft + 135, bqz, PLeft + 135, bqx)
-            aa.DrawLine(myPen, PLeft + 150, bqz, PLeft + 150, bqx)
-            aa.DrawLine(myPen, PLeft + 165, bqz, PLeft + 165, bqx)
+            aa.DrawLine(myPen, PLeft + 5, ColumnLineTopY, PLeft + 5, bqx)
+            aa.DrawLine(myPen, PLeft + 45, ColumnLineTopY, PLeft + 45, bqx)
+            aa.DrawLine(myPen, PLeft + 70, ColumnLineTopY, PLeft + 70, bqx)
+            aa.DrawLine(myPen, PLeft + 105, ColumnLineTopY, PLeft + 105, bqx)
+            aa.DrawLine(myPen, PLeft + 120, ColumnLineTopY, PLeft + 120, bqx)
+            aa.DrawLine(myPen, PLeft + 135, ColumnLineTopY, PLeft + 135, bqx)
+            aa.DrawLine(myPen, PLeft + 150, ColumnLineTopY, PLeft + 150, bqx)
+            aa.DrawLine(myPen, PLeft + 165, ColumnLineTopY, PLeft + 165, bqx)
 
             ' The inner-column table shares the outer table's bottom rule. bqy moves to that
             ' rule with no gap, and the next side lines continue from it.
@@ -563,7 +563,7 @@ Partial Public Class insatu
             aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
 
             bqx = bqx + 2.5
-            bqz = bqx
+            ColumnLineTopY = bqx
             aa.DrawLine(myPen, PLeft, bqx, PLeft + 180, bqx)
             bqx = bqx + 2.5
             Sy = ml.ΞЅ
@@ -833,7 +833,7 @@ Partial Public Class insatu
                 aa.DrawRectangle(myPen, PLeft + 165.5, bqx - 2, 14, 4)
             End If
             ' The inner table is closed the same way as the outer one: thick bottom rule, side
-            ' lines from bqy, dividers from bqz.
+            ' lines from bqy, dividers from ColumnLineTopY.
             bqx = bqx + 2.5
             myPen.Width = 0.3
             aa.DrawLine(myPen, PLeft, bqx, PLeft + 180, bqx)
@@ -841,14 +841,14 @@ Partial Public Class insatu
             aa.DrawLine(myPen, PLeft, bqy, PLeft, bqx)
             aa.DrawLine(myPen, PLeft + 180, bqy, PLeft + 180, bqx)
             myPen.Width = 0.1
-            aa.DrawLine(myPen, PLeft + 5, bqz, PLeft + 5, bqx)
-            aa.DrawLine(myPen, PLeft + 45, bqz, PLeft + 45, bqx)
-            aa.DrawLine(myPen, PLeft + 70, bqz, PLeft + 70, bqx)
-            aa.DrawLine(myPen, PLeft + 105, bqz, PLeft + 105, bqx)
-            aa.DrawLine(myPen, PLeft + 120, bqz, PLeft + 120, bqx)
-            aa.DrawLine(myPen, PLeft + 135, bqz, PLeft + 135, bqx)
-            aa.DrawLine(myPen, PLeft + 150, bqz, PLeft + 150, bqx)
-            aa.DrawLine(myPen, PLeft + 165, bqz, PLeft + 165, bqx)
+            aa.DrawLine(myPen, PLeft + 5, ColumnLineTopY, PLeft + 5, bqx)
+            aa.DrawLine(myPen, PLeft + 45, ColumnLineTopY, PLeft + 45, bqx)
+            aa.DrawLine(myPen, PLeft + 70, ColumnLineTopY, PLeft + 70, bqx)
+            aa.DrawLine(myPen, PLeft + 105, ColumnLineTopY, PLeft + 105, bqx)
+            aa.DrawLine(myPen, PLeft + 120, ColumnLineTopY, PLeft + 120, bqx)
+            aa.DrawLine(myPen, PLeft + 135, ColumnLineTopY, PLeft + 135, bqx)
+            aa.DrawLine(myPen, PLeft + 150, ColumnLineTopY, PLeft + 150, bqx)
+            aa.DrawLine(myPen, PLeft + 165, ColumnLineTopY, PLeft + 165, bqx)
             ' A 3-unit gap and a new thick rule, with bqx then set 2.5 below it. This
             ' reproduces the state after the load-area table, so the first-storey code below
             ' runs the same whether or not the second storey was printed.
@@ -884,7 +884,7 @@ Partial Public Class insatu
         aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
         bqx = bqx + 2.5
         ' Dividers again start under this title row.
-        bqz = bqx
+        ColumnLineTopY = bqx
         aa.DrawLine(myPen, PLeft, bqx, PLeft + 180, bqx)
         bqx = bqx + 2.5
         Sy = ml.ΞЅ
@@ -1157,14 +1157,14 @@ Partial Public Class insatu
         aa.DrawLine(myPen, PLeft, bqy, PLeft, bqx)
         aa.DrawLine(myPen, PLeft + 180, bqy, PLeft + 180, bqx)
         myPen.Width = 0.1
-        aa.DrawLine(myPen, PLeft + 5, bqz, PLeft + 5, bqx)
-        aa.DrawLine(myPen, PLeft + 45, bqz, PLeft + 45, bqx)
-        aa.DrawLine(myPen, PLeft + 70, bqz, PLeft + 70, bqx)
-        aa.DrawLine(myPen, PLeft + 105, bqz, PLeft + 105, bqx)
-        aa.DrawLine(myPen, PLeft + 120, bqz, PLeft + 120, bqx)
-        aa.DrawLine(myPen, PLeft + 135, bqz, PLeft + 135, bqx)
-        aa.DrawLine(myPen, PLeft + 150, bqz, PLeft + 150, bqx)
-        aa.DrawLine(myPen, PLeft + 165, bqz, PLeft + 165, bqx)
+        aa.DrawLine(myPen, PLeft + 5, ColumnLineTopY, PLeft + 5, bqx)
+        aa.DrawLine(myPen, PLeft + 45, ColumnLineTopY, PLeft + 45, bqx)
+        aa.DrawLine(myPen, PLeft + 70, ColumnLineTopY, PLeft + 70, bqx)
+        aa.DrawLine(myPen, PLeft + 105, ColumnLineTopY, PLeft + 105, bqx)
+        aa.DrawLine(myPen, PLeft + 120, ColumnLineTopY, PLeft + 120, bqx)
+        aa.DrawLine(myPen, PLeft + 135, ColumnLineTopY, PLeft + 135, bqx)
+        aa.DrawLine(myPen, PLeft + 150, ColumnLineTopY, PLeft + 150, bqx)
+        aa.DrawLine(myPen, PLeft + 165, ColumnLineTopY, PLeft + 165, bqx)
 
         ' The first-storey inner table hangs directly off the outer table's bottom rule, with
         ' no gap.
@@ -1182,7 +1182,7 @@ Partial Public Class insatu
         aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
 
         bqx = bqx + 2.5
-        bqz = bqx
+        ColumnLineTopY = bqx
         aa.DrawLine(myPen, PLeft, bqx, PLeft + 180, bqx)
         bqx = bqx + 2.5
         Sy = ml.ΞЅ
@@ -1460,14 +1460,14 @@ Partial Public Class insatu
         aa.DrawLine(myPen, PLeft, bqy, PLeft, bqx)
         aa.DrawLine(myPen, PLeft + 180, bqy, PLeft + 180, bqx)
         myPen.Width = 0.1
-        aa.DrawLine(myPen, PLeft + 5, bqz, PLeft + 5, bqx)
-        aa.DrawLine(myPen, PLeft + 45, bqz, PLeft + 45, bqx)
-        aa.DrawLine(myPen, PLeft + 70, bqz, PLeft + 70, bqx)
-        aa.DrawLine(myPen, PLeft + 105, bqz, PLeft + 105, bqx)
-        aa.DrawLine(myPen, PLeft + 120, bqz, PLeft + 120, bqx)
-        aa.DrawLine(myPen, PLeft + 135, bqz, PLeft + 135, bqx)
-        aa.DrawLine(myPen, PLeft + 150, bqz, PLeft + 150, bqx)
-        aa.DrawLine(myPen, PLeft + 165, bqz, PLeft + 165, bqx)
+        aa.DrawLine(myPen, PLeft + 5, ColumnLineTopY, PLeft + 5, bqx)
+        aa.DrawLine(myPen, PLeft + 45, ColumnLineTopY, PLeft + 45, bqx)
+        aa.DrawLine(myPen, PLeft + 70, ColumnLineTopY, PLeft + 70, bqx)
+        aa.DrawLine(myPen, PLeft + 105, ColumnLineTopY, PLeft + 105, bqx)
+        aa.DrawLine(myPen, PLeft + 120, ColumnLineTopY, PLeft + 120, bqx)
+        aa.DrawLine(myPen, PLeft + 135, ColumnLineTopY, PLeft + 135, bqx)
+        aa.DrawLine(myPen, PLeft + 150, ColumnLineTopY, PLeft + 150, bqx)
+        aa.DrawLine(myPen, PLeft + 165, ColumnLineTopY, PLeft + 165, bqx)
         ' The buckling table starts here. bqy is set once at its top rule and is not moved
         ' until its side lines are drawn, so those lines and the dividers span both storeys in
         ' one frame.
@@ -2219,26 +2219,26 @@ Partial Public Class insatu
             PRN_vert = bqx - sizesiz.Height / 2
             aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
 
-            ' bou and bot are assigned immediately before txtwidthcheck(), and bos and bor are read
+            ' WrapSourceText and WrapByteWidth are assigned immediately before txtwidthcheck(), and WrappedLineCount and WrappedTextLines are read
             ' immediately after it, so these three steps must stay together in this order.
-            bou = maincad.Text詳細柱負担補足事項.Text
-            bot = 90
+            WrapSourceText = maincad.Text詳細柱負担補足事項.Text
+            WrapByteWidth = 90
             txtwidthcheck()
             ' At most five lines are printed, because the box below has a fixed height.
-            If bos > 5 Then bos = 5
-            For i = 1 To bos
-                Sy = bor(i - 1)
+            If WrappedLineCount > 5 Then WrappedLineCount = 5
+            For i = 1 To WrappedLineCount
+                Sy = WrappedTextLines(i - 1)
                 ' Here the layout width is 1000, not 5000.
                 sizesiz = aa.MeasureString(Sy, ff0, 1000, strFormat) '印字する時の縦と横の長さを計算している
                 PRN_horiz = PLeft + 25
                 ' Lines are 4 apart starting at bqx, so their centres fall at +0, +4, +8, +12
-                ' and +16. bor is read from index 0.
+                ' and +16. WrappedTextLines is read from index 0.
                 PRN_vert = bqx + 4 * (i - 1) - sizesiz.Height / 2
                 aa.DrawString(Sy, ff0, Brushes.Black, PRN_horiz, PRN_vert)
 
             Next
             ' The height is fixed at 18.5: 16 to the fifth line's centre plus 2.5 of margin.
-            ' The box is this size however many lines were printed, and if bos is zero or less
+            ' The box is this size however many lines were printed, and if WrappedLineCount is zero or less
             ' the loop does not run and an empty box is still drawn.
             bqx = bqx + 18.5
             myPen.Width = 0.3

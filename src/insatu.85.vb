@@ -44,27 +44,27 @@ Partial Public Class insatu
         penw.Width = 0.1
         Dim btp
         Dim btq
-        ' bto picks one of two grid origins. Offsets of 5 or less shift the grid back by that
-        ' amount, and larger ones are capped at 5; bpu 3 gives btp 44, bpu 9 gives 42.
-        If bto = 1 Then
-            If bpu <= 5 Then
-                btp = 47 - bpu
+        ' YousiBairitu picks one of two grid origins. Offsets of 5 or less shift the grid back by that
+        ' amount, and larger ones are capped at 5; PrintableOffsetX 3 gives btp 44, PrintableOffsetX 9 gives 42.
+        If YousiBairitu = 1 Then
+            If PrintableOffsetX <= 5 Then
+                btp = 47 - PrintableOffsetX
             Else
                 btp = 42
             End If
-            If bpv <= 5 Then
-                btq = 225 - bpv
+            If PrintableOffsetY <= 5 Then
+                btq = 225 - PrintableOffsetY
             Else
                 btq = 220
             End If
         Else
-            If bpu <= 5 Then
-                btp = 265 - bpu
+            If PrintableOffsetX <= 5 Then
+                btp = 265 - PrintableOffsetX
             Else
                 btp = 260
             End If
-            If bpv <= 5 Then
-                btq = 8 - bpv
+            If PrintableOffsetY <= 5 Then
+                btq = 8 - PrintableOffsetY
             Else
                 btq = 3
             End If

@@ -9,7 +9,7 @@ Partial Public Class insatu
 	''' Draws the header block of the report onto g. The title's placement comes from ma.mh.PLeft
 	''' and PTop, and the table's top edge from ma.mh.PTop.
 	''' </summary>
-	Private Sub bva(ByVal g As System.Drawing.Graphics)
+	Private Sub DrawMenZaiSeinoTable(ByVal g As System.Drawing.Graphics)
 		
 		Dim pen As New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))
 		Dim brush As New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))
@@ -52,27 +52,27 @@ Partial Public Class insatu
 		
 		Dim baseX As Object
 		Dim baseY As Object
-		' The offset from bpu or bpv is capped at 5. For example, bto = 1 with bpu = 3 gives baseX
-		' 44, while any bpu above 5 gives 42.
-		If bto = 1 Then 
-			If bpu <= 5 Then
-				baseX = 47 - bpu
+		' The offset from PrintableOffsetX or PrintableOffsetY is capped at 5. For example, YousiBairitu = 1 with PrintableOffsetX = 3 gives baseX
+		' 44, while any PrintableOffsetX above 5 gives 42.
+		If YousiBairitu = 1 Then 
+			If PrintableOffsetX <= 5 Then
+				baseX = 47 - PrintableOffsetX
 			Else
 				baseX = 42
 			End If
-			If bpv <= 5 Then
-				baseY = 225 - bpv
+			If PrintableOffsetY <= 5 Then
+				baseY = 225 - PrintableOffsetY
 			Else
 				baseY = 220
 			End If
 		Else
-			If bpu <= 5 Then
-				baseX = 180 - bpu
+			If PrintableOffsetX <= 5 Then
+				baseX = 180 - PrintableOffsetX
 			Else
 				baseX = 175
 			End If
-			If bpv <= 5 Then
-				baseY = 8 - bpv
+			If PrintableOffsetY <= 5 Then
+				baseY = 8 - PrintableOffsetY
 			Else
 				baseY = 3
 			End If

@@ -23,9 +23,9 @@ Partial Public Class insatu
         ' Centres the title across a width of 170 from PLeft. For example, a 50-wide title starts
         ' 60 in.
         x = ma.mh.PLeft + System.Math.Round((170 - nn.Width) / 2, 0)
-        ' The title moves down to PTop+125 only when brk is 1 and bpn is 2. Every other case
+        ' The title moves down to PTop+125 only when 縮小印刷Flg is 1 and bpn is 2. Every other case
         ' places it at PTop+2.
-        If brk = 1 And bpn = 2 Then
+        If 縮小印刷Flg = 1 And bpn = 2 Then
             y = ma.mh.PTop + 125
         Else
             y = ma.mh.PTop + 2
@@ -377,15 +377,15 @@ Partial Public Class insatu
         btv = ma.ml.Ξφ
         nn = aa.MeasureString(btv, syotai, 8000, fmt)
         x = -System.Math.Round(nn.Width / 2, 0)
-        ' These y values are in the flipped space, 1000 and 1500 beyond bql. Both labels are
+        ' These y values are in the flipped space, 1000 and 1500 beyond PlanFrameHalfHeight. Both labels are
         ' centred on x = 0.
-        y = Int(bql + 1000)
+        y = Int(PlanFrameHalfHeight + 1000)
         aa.DrawString(btv, syotai, brushB, x, y)
 
         btv = ma.ml.Ξχ
         nn = aa.MeasureString(btv, syotai, 8000, fmt)
         x = -System.Math.Round(nn.Width / 2, 0)
-        y = Int(bql + 1500)
+        y = Int(PlanFrameHalfHeight + 1500)
         aa.DrawString(btv, syotai, brushB, x, y)
 
         aa.ScaleTransform(1, -1)

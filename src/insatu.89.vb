@@ -256,11 +256,11 @@ Partial Public Class insatu
                     aa.ScaleTransform(1, -1)
                     sz = aa.MeasureString(btv, font1, 4000, sf)
                     x = Int(Val(mh.SinData(i, 1))) - CInt(sz.Width / 2)
-                    ' In the flipped space the text ends 50 units before bql. In plan coordinates
-                    ' that puts it just past -bql, inside the 800-unit gap where the axis line
-                    ' starts. For example, bql = 10000 and a text height of 300 place it from y =
+                    ' In the flipped space the text ends 50 units before PlanFrameHalfHeight. In plan coordinates
+                    ' that puts it just past -PlanFrameHalfHeight, inside the 800-unit gap where the axis line
+                    ' starts. For example, PlanFrameHalfHeight = 10000 and a text height of 300 place it from y =
                     ' -9950 to -9650, while the line begins at -9200.
-                    y = Int(bql) - CInt(sz.Height) - 50
+                    y = Int(PlanFrameHalfHeight) - CInt(sz.Height) - 50
                     aa.DrawString(btv, font1, b, x, y)
                     aa.ScaleTransform(1, -1)
 
@@ -273,18 +273,18 @@ Partial Public Class insatu
                     If mh.YukaKukakuHoko = 2 Then
                         If bpn = 1 And mh.SinData(i, 10) = 1 Then
                             p0(1) = Int(Val(mh.SinData(i, 1)))
-                            ' The line runs from 800 units inside -bql up to bql, leaving room for
-                            ' the label at the -bql end. It is drawn only for storey 1 with column
+                            ' The line runs from 800 units inside -PlanFrameHalfHeight up to PlanFrameHalfHeight, leaving room for
+                            ' the label at the -PlanFrameHalfHeight end. It is drawn only for storey 1 with column
                             ' 10 set, or storey 2 with column 11 set.
-                            p0(2) = Int(-bql + (400 * 2))
+                            p0(2) = Int(-PlanFrameHalfHeight + (400 * 2))
                             p0(3) = Int(Val(mh.SinData(i, 1)))
-                            p0(4) = Int(bql)
+                            p0(4) = Int(PlanFrameHalfHeight)
                             aa.DrawLine(line1, p0(1), p0(2), p0(3), p0(4))
                         ElseIf bpn = 2 And mh.SinData(i, 11) = 1 Then
                             p0(1) = Int(Val(mh.SinData(i, 1)))
-                            p0(2) = Int(-bql + (400 * 2))
+                            p0(2) = Int(-PlanFrameHalfHeight + (400 * 2))
                             p0(3) = Int(Val(mh.SinData(i, 1)))
-                            p0(4) = Int(bql)
+                            p0(4) = Int(PlanFrameHalfHeight)
                             aa.DrawLine(line1, p0(1), p0(2), p0(3), p0(4))
                         End If
                     End If
@@ -312,9 +312,9 @@ Partial Public Class insatu
                     End If
                     aa.ScaleTransform(1, -1)
                     sz = aa.MeasureString(btv, font1, 4000, sf)
-                    ' The label is right-aligned 150 units short of bqk. That places it in the gap
-                    ' left by the axis line, which stops 800 units before bqk.
-                    x = Int(bqk) - 150 - CInt(sz.Width)
+                    ' The label is right-aligned 150 units short of PlanFrameHalfWidth. That places it in the gap
+                    ' left by the axis line, which stops 800 units before PlanFrameHalfWidth.
+                    x = Int(PlanFrameHalfWidth) - 150 - CInt(sz.Width)
                     y = -Int(Val(mh.SinData(i, 2))) - CInt(sz.Height / 2)
                     aa.DrawString(btv, font1, b, x, y)
                     aa.ScaleTransform(1, -1)
@@ -326,15 +326,15 @@ Partial Public Class insatu
                     ' direction 2.
                     If mh.YukaKukakuHoko = 1 Then
                         If bpn = 1 And mh.SinData(i, 10) = 1 Then
-                            p0(1) = Int(-bqk)
+                            p0(1) = Int(-PlanFrameHalfWidth)
                             p0(2) = Int(Val(mh.SinData(i, 2)))
-                            p0(3) = Int(bqk - (400 * 2))
+                            p0(3) = Int(PlanFrameHalfWidth - (400 * 2))
                             p0(4) = Int(Val(mh.SinData(i, 2)))
                             aa.DrawLine(line1, p0(1), p0(2), p0(3), p0(4))
                         ElseIf bpn = 2 And mh.SinData(i, 11) = 1 Then
-                            p0(1) = Int(-bqk)
+                            p0(1) = Int(-PlanFrameHalfWidth)
                             p0(2) = Int(Val(mh.SinData(i, 2)))
-                            p0(3) = Int(bqk - (400 * 2))
+                            p0(3) = Int(PlanFrameHalfWidth - (400 * 2))
                             p0(4) = Int(Val(mh.SinData(i, 2)))
                             aa.DrawLine(line1, p0(1), p0(2), p0(3), p0(4))
                         End If

@@ -9,7 +9,7 @@ Partial Public Class insatu
     Private Sub 準耐力壁等描画(ByVal aa As System.Drawing.Graphics)
         ' Draws the whole report page onto aa in one pass. X positions are offsets from mh.PLeft
         ' across a table 180 wide, and rows are spaced 3 apart down from mh.PTop. btd, bte, btf,
-        ' btv, bqx, bqy, bqz and bra are not declared here, so they keep their values between
+        ' btv, bqx, bqy, ColumnLineTopY and bra are not declared here, so they keep their values between
         ' calls. Any runtime error after the On Error line skips the rest of the page and jumps to
         ' Err_Renamed.
         Dim btg As Font
@@ -73,11 +73,11 @@ Partial Public Class insatu
 
         '枠を印刷
         btt.Width = 0.1
-        ' bqx is the running y position. bqy and bqz keep the table top so the outer verticals and
+        ' bqx is the running y position. bqy and ColumnLineTopY keep the table top so the outer verticals and
         ' the full-height column rules can be drawn at the end, once the table's bottom is known.
         bqx = mh.PTop + 10
         bqy = bqx
-        bqz = bqx
+        ColumnLineTopY = bqx
         btt.Width = 0.3
         ' The top rule of the table is drawn with the thick pen. The width is then set back to
         ' thin for the inner rules.
@@ -2109,20 +2109,20 @@ Partial Public Class insatu
         '表頭のその他
         '線
         btt.Width = 0.1
-        ' Rules that start at bqz run the full height of the table. The rule at 128 divides the
+        ' Rules that start at ColumnLineTopY run the full height of the table. The rule at 128 divides the
         ' storey-1 group from the storey-2 group.
-        aa.DrawLine(btt, mh.PLeft + 7, bqz, mh.PLeft + 7, bqx)
-        aa.DrawLine(btt, mh.PLeft + 14, bqz, mh.PLeft + 14, bqx)
-        aa.DrawLine(btt, mh.PLeft + 37, bqz, mh.PLeft + 37, bqx)
-        aa.DrawLine(btt, mh.PLeft + 50, bqz, mh.PLeft + 50, bqx)
-        aa.DrawLine(btt, mh.PLeft + 63, bqz, mh.PLeft + 63, bqx)
-        aa.DrawLine(btt, mh.PLeft + 76, bqz, mh.PLeft + 76, bqx)
+        aa.DrawLine(btt, mh.PLeft + 7, ColumnLineTopY, mh.PLeft + 7, bqx)
+        aa.DrawLine(btt, mh.PLeft + 14, ColumnLineTopY, mh.PLeft + 14, bqx)
+        aa.DrawLine(btt, mh.PLeft + 37, ColumnLineTopY, mh.PLeft + 37, bqx)
+        aa.DrawLine(btt, mh.PLeft + 50, ColumnLineTopY, mh.PLeft + 50, bqx)
+        aa.DrawLine(btt, mh.PLeft + 63, ColumnLineTopY, mh.PLeft + 63, bqx)
+        aa.DrawLine(btt, mh.PLeft + 76, ColumnLineTopY, mh.PLeft + 76, bqx)
         ' These rules start at bra, below the storey captions, so each caption stays in one piece
         ' across its group.
         aa.DrawLine(btt, mh.PLeft + 89, bra, mh.PLeft + 89, bqx)
         aa.DrawLine(btt, mh.PLeft + 102, bra, mh.PLeft + 102, bqx)
         aa.DrawLine(btt, mh.PLeft + 115, bra, mh.PLeft + 115, bqx)
-        aa.DrawLine(btt, mh.PLeft + 128, bqz, mh.PLeft + 128, bqx)
+        aa.DrawLine(btt, mh.PLeft + 128, ColumnLineTopY, mh.PLeft + 128, bqx)
         aa.DrawLine(btt, mh.PLeft + 141, bra, mh.PLeft + 141, bqx)
         aa.DrawLine(btt, mh.PLeft + 154, bra, mh.PLeft + 154, bqx)
         aa.DrawLine(btt, mh.PLeft + 167, bra, mh.PLeft + 167, bqx)

@@ -58,8 +58,8 @@ Partial Public Class insatu
         posy = bqx - sizeA.Height / 2
         g.DrawString(btv, myfont, Brushes.Black, posx, posy)
         bqx += 3.5
-        ' bqz is the top of the inner column lines, so those lines skip the caption row above it.
-        bqz = bqx
+        ' ColumnLineTopY is the top of the inner column lines, so those lines skip the caption row above it.
+        ColumnLineTopY = bqx
         g.DrawLine(myPen, PLeft, bqx, PLeft + 180, bqx)
 
         bqx += 3.5
@@ -566,9 +566,9 @@ Partial Public Class insatu
         g.DrawLine(myPen, PLeft, bqy, PLeft, bqx)
         g.DrawLine(myPen, PLeft + 180, bqy, PLeft + 180, bqx)
         myPen.Width = 0.1
-        g.DrawLine(myPen, PLeft + 10, bqz, PLeft + 10, bqx)
+        g.DrawLine(myPen, PLeft + 10, ColumnLineTopY, PLeft + 10, bqx)
         For i = 0 To 8
-            g.DrawLine(myPen, PLeft + 27 + i * 17, bqz, PLeft + 27 + i * 17, bqx)
+            g.DrawLine(myPen, PLeft + 27 + i * 17, ColumnLineTopY, PLeft + 27 + i * 17, bqx)
         Next i
 
         ' This must stay above the label. Without it, a page that printed without error would also

@@ -52,9 +52,9 @@ Partial Public Class insatu
         Y1 = bqx - re.Height / 2
         g.DrawString(btv, fo, Brushes.Black, X1, Y1)
         bqx = bqx + 3.5
-        ' bqz marks the top of the column dividers, so the first header row stays one undivided
+        ' ColumnLineTopY marks the top of the column dividers, so the first header row stays one undivided
         ' band.
-        bqz = bqx
+        ColumnLineTopY = bqx
         g.DrawLine(pn, ma.mh.PLeft, bqx, ma.mh.PLeft + 180, bqx)
         bqx = bqx + 3.5
 
@@ -465,11 +465,11 @@ Partial Public Class insatu
         g.DrawLine(pn, ma.mh.PLeft + 180, bqy, ma.mh.PLeft + 180, bqx)
         pn.Width = 0.1
 
-        ' Column dividers run from bqz to the bottom rule: one at PLeft+10 and nine from PLeft+27
+        ' Column dividers run from ColumnLineTopY to the bottom rule: one at PLeft+10 and nine from PLeft+27
         ' to PLeft+163 in steps of 17.
-        g.DrawLine(pn, ma.mh.PLeft + 10, bqz, ma.mh.PLeft + 10, bqx)
+        g.DrawLine(pn, ma.mh.PLeft + 10, ColumnLineTopY, ma.mh.PLeft + 10, bqx)
         For i0 = 0 To 8
-            g.DrawLine(pn, ma.mh.PLeft + 27 + i0 * 17, bqz, ma.mh.PLeft + 27 + i0 * 17, bqx)
+            g.DrawLine(pn, ma.mh.PLeft + 27 + i0 * 17, ColumnLineTopY, ma.mh.PLeft + 27 + i0 * 17, bqx)
         Next i0
         ' bqx stays at the footer's centre line when the method returns, and a continuation call
         ' builds on that value.

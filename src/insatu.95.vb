@@ -43,9 +43,9 @@ Partial Public Class insatu
         aklj = bqx - am.Height / 2
         aa.DrawString(btv, ab, Brushes.Black, ajkj, aklj)
         bqx = bqx + 3.5
-        ' bqz keeps the top of the header body. The inner vertical rules start here, so they do
+        ' ColumnLineTopY keeps the top of the header body. The inner vertical rules start here, so they do
         ' not cross the top header row.
-        bqz = bqx
+        ColumnLineTopY = bqx
         aa.DrawLine(ai, mh.PLeft, bqx, mh.PLeft + 180, bqx)
         bqx = bqx + 3.5
         btv = ml.lrh() ' "開口"
@@ -496,9 +496,9 @@ Partial Public Class insatu
         aa.DrawLine(ai, mh.PLeft, bqy, mh.PLeft, bqx)
         aa.DrawLine(ai, mh.PLeft + 180, bqy, mh.PLeft + 180, bqx)
         ai.Width = 0.1#
-        aa.DrawLine(ai, mh.PLeft + 9, bqz, mh.PLeft + 9, bqx)
+        aa.DrawLine(ai, mh.PLeft + 9, ColumnLineTopY, mh.PLeft + 9, bqx)
         For ac = 0 To 7
-            aa.DrawLine(ai, mh.PLeft + 28 + ac * 19, bqz, mh.PLeft + 28 + ac * 19, bqx)
+            aa.DrawLine(ai, mh.PLeft + 28 + ac * 19, ColumnLineTopY, mh.PLeft + 28 + ac * 19, bqx)
         Next
 
         '表のおわり

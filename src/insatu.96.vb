@@ -84,9 +84,9 @@ lb_lb3:
         g.DrawString(btv, C_Font, Brushes.Black, moziX, moziY)
 
         bqx = bqx + 3.5#
-        ' bqz keeps this line's position, so the inner column dividers start below the first
+        ' ColumnLineTopY keeps this line's position, so the inner column dividers start below the first
         ' heading row rather than at the top rule.
-        bqz = bqx
+        ColumnLineTopY = bqx
         g.DrawLine(p1, mh.PLeft, bqx, mh.PLeft + 180, bqx)
 
         bqx = bqx + 3.5#
@@ -574,9 +574,9 @@ lb_lb5:
         g.DrawLine(p1, mh.PLeft + 180, bqy, mh.PLeft + 180, bqx)
 
         p1.Width = 0.1
-        g.DrawLine(p1, mh.PLeft + 9, bqz, mh.PLeft + 9, bqx)
+        g.DrawLine(p1, mh.PLeft + 9, ColumnLineTopY, mh.PLeft + 9, bqx)
         For i = 0 To 7
-            g.DrawLine(p1, mh.PLeft + 28 + i * 19, bqz, mh.PLeft + 28 + i * 19, bqx)
+            g.DrawLine(p1, mh.PLeft + 28 + i * 19, ColumnLineTopY, mh.PLeft + 28 + i * 19, bqx)
         Next
 
 

@@ -7,7 +7,7 @@ Partial Public Class insatu
     ''' and a text column sits at PLeft+317*bpx. If a runtime error occurs, a large grey notice is
     ''' drawn instead.
     ''' </summary>
-    Private Sub bvl(ByVal aa As Drawing.Graphics)
+    Private Sub DrawKokubanFrame(ByVal aa As Drawing.Graphics)
 
         Dim Pen As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim Brush As Drawing.SolidBrush = _

@@ -28,15 +28,15 @@ Partial Public Class insatu
         Dim strFormat As StringFormat = New StringFormat
 
         g.PageUnit = GraphicsUnit.Millimeter
-        ' An offset of 0..5 mm pulls the margin in, e.g. bpu = 3 gives PLeft 17; any larger value
+        ' An offset of 0..5 mm pulls the margin in, e.g. PrintableOffsetX = 3 gives PLeft 17; any larger value
         ' falls back to a fixed 15.
-        If bpu <= 5 Then
-            mh.PLeft = 20 - bpu
+        If PrintableOffsetX <= 5 Then
+            mh.PLeft = 20 - PrintableOffsetX
         Else
             mh.PLeft = 15 '15
         End If
-        If bpv <= 5 Then
-            mh.PTop = 16 - bpv
+        If PrintableOffsetY <= 5 Then
+            mh.PTop = 16 - PrintableOffsetY
         Else
             mh.PTop = 11 '11
         End If
@@ -78,8 +78,8 @@ Partial Public Class insatu
         f.Dispose()
         f = New System.Drawing.Font(mh.InsatuFont, fSize, FontStyle.Regular)
         wLeft = mh.PLeft
-        ' Title rows sit 3 mm apart; when bto = 1.4 the whole block is 5 mm lower.
-        If bto = 1.4 Then
+        ' Title rows sit 3 mm apart; when YousiBairitu = 1.4 the whole block is 5 mm lower.
+        If YousiBairitu = 1.4 Then
             wTop = mh.PTop - 5
         Else
             wTop = mh.PTop - 10
@@ -88,7 +88,7 @@ Partial Public Class insatu
 
         btv = mh.Komoku(0)
         wLeft = mh.PLeft
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             wTop = mh.PTop - 2
         Else
             wTop = mh.PTop - 7
@@ -99,7 +99,7 @@ Partial Public Class insatu
             If mh.Komoku(7) <> "" Then
                 btv = ml.sne() & mh.Komoku(7)
                 wLeft = mh.PLeft
-                If bto = 1.4 Then
+                If YousiBairitu = 1.4 Then
                     wTop = mh.PTop + 1
                 Else
                     wTop = mh.PTop - 4
@@ -110,13 +110,13 @@ Partial Public Class insatu
             If mh.Komoku(4) <> "" Then
                 btv = ml.snf() & mh.Komoku(4)
                 If mh.Komoku(7) <> "" Then
-                    If bto = 1.4 Then
+                    If YousiBairitu = 1.4 Then
                         wTop = mh.PTop + 4
                     Else
                         wTop = mh.PTop - 1
                     End If
                 Else
-                    If bto = 1.4 Then
+                    If YousiBairitu = 1.4 Then
                         wTop = mh.PTop + 1
                     Else
                         wTop = mh.PTop - 4
@@ -128,7 +128,7 @@ Partial Public Class insatu
         End If
         ' Five 72 pt copies, 50 mm apart from PTop+40 to PTop+240, centred on x = 205 mm or 105
         ' mm; e.g. width 100 gives left 155.
-        If bto = 1.4 Then
+        If YousiBairitu = 1.4 Then
             fSize = 72
             f.Dispose()
             f = New System.Drawing.Font(ml.Ό(), fSize, FontStyle.Bold)
@@ -194,34 +194,34 @@ Partial Public Class insatu
         f = New System.Drawing.Font(mh.InsatuFont, fSize, FontStyle.Regular)
         If Checkページ印刷.Checked = True Then
             ' Drawing pages jump the counter forward to their stored number, but only when that is
-            ' larger than btg.
-            If bpj = 31 And Check平面図.Checked = True And bth(1) > 0 And bth(1) > btg Then
-                btv = ml.nsy() & bth(1)
-                btg = bth(1)
-            ElseIf bpj = 32 And Check金物一覧表.Checked = True And Check平面図金物.Checked = True And bth(30) + 1 > 0 And bth(30) + 1 > btg Then
-                btv = ml.nsy() & (bth(30) + 1)
-                btg = (bth(30) + 1)
-            ElseIf bpj = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked = True And bth(30) + 1 > 0 And bth(30) + 1 > btg Then
-                btv = ml.nsy() & (bth(30) + 1)
-                btg = (bth(30) + 1)
+            ' larger than RunningPageNo.
+            If bpj = 31 And Check平面図.Checked = True And SectionStartPage(1) > 0 And SectionStartPage(1) > RunningPageNo Then
+                btv = ml.nsy() & SectionStartPage(1)
+                RunningPageNo = SectionStartPage(1)
+            ElseIf bpj = 32 And Check金物一覧表.Checked = True And Check平面図金物.Checked = True And SectionStartPage(30) + 1 > 0 And SectionStartPage(30) + 1 > RunningPageNo Then
+                btv = ml.nsy() & (SectionStartPage(30) + 1)
+                RunningPageNo = (SectionStartPage(30) + 1)
+            ElseIf bpj = 32 And Check金物一覧表.Checked = False And Check平面図金物.Checked = True And SectionStartPage(30) + 1 > 0 And SectionStartPage(30) + 1 > RunningPageNo Then
+                btv = ml.nsy() & (SectionStartPage(30) + 1)
+                RunningPageNo = (SectionStartPage(30) + 1)
             Else
                 ' With a cover page the start number is ignored.
                 If Check表紙.Checked = True Then
-                    btv = ml.nsy() & btg
+                    btv = ml.nsy() & RunningPageNo
                 ElseIf Fix(Val(Text印刷開始番号.Text)) <= 0 Then
-                    btv = ml.nsy() & btg
+                    btv = ml.nsy() & RunningPageNo
                 Else
-                    btv = ml.nsy() & (btg + Fix(Val(Text印刷開始番号.Text)) - 1)
+                    btv = ml.nsy() & (RunningPageNo + Fix(Val(Text印刷開始番号.Text)) - 1)
                 End If
             End If
             ' Advanced on every printed page, so the next call continues the sequence.
-            btg = btg + 1
+            RunningPageNo = RunningPageNo + 1
             If Check頁印刷中央下.Checked = True Then
                 btv = btv & ml.nsz()
                 Dim stringSize6 As SizeF = g.MeasureString(btv, f, 1000, strFormat)
-                ' Only bto = 1 uses the narrower offsets; any other value, 1.4 included, uses the
+                ' Only YousiBairitu = 1 uses the narrower offsets; any other value, 1.4 included, uses the
                 ' wider ones.
-                If bto = 1 Then
+                If YousiBairitu = 1 Then
                     wLeft = mh.PLeft + 90 - stringSize6.Width / 2
                 Else
                     wLeft = mh.PLeft + 180 - stringSize6.Width / 2
@@ -232,7 +232,7 @@ Partial Public Class insatu
             Else
 
                 Dim stringSize6 As SizeF = g.MeasureString(btv, f, 1000, strFormat)
-                If bto = 1 Then
+                If YousiBairitu = 1 Then
                     ' Right-aligned: the text's right edge ends at the offset.
                     wLeft = mh.PLeft + 175 - stringSize6.Width
                 Else

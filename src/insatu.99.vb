@@ -5,15 +5,15 @@ Partial Public Class insatu
     ''' Table of up to 21 distinct wall entries: column 0 is thickness, 1 is type, 2 is the
     ''' printable description and 3 is the finish code.
     ''' </summary>
-    Dim btb(,) As Object
-    Dim btc As Object
+    Dim KabeSiyoTable(,) As Object
+    Dim KabeSiyoTableCount As Object
     Dim btv$
 
     ''' <summary>
-    ''' Fills btb from the drawing lines, sets each row's description, then blanks repeated
-    ''' descriptions. btc ends up holding the number of filled rows.
+    ''' Fills KabeSiyoTable from the drawing lines, sets each row's description, then blanks repeated
+    ''' descriptions. KabeSiyoTableCount ends up holding the number of filled rows.
     ''' </summary>
-    Private Sub tbo()
+    Private Sub BuildKabeSiyoTable()
         ' btv is the suffix appended to many of the descriptions below, so it must be set before
         ' they are built.
         If mh.TutinuriKABEChk Then
@@ -28,7 +28,7 @@ Partial Public Class insatu
         ' every row, so unused rows must hold 0.
         For aa = 0 To 20
             For ab = 0 To 3
-                btb(aa, ab) = 0
+                KabeSiyoTable(aa, ab) = 0
             Next
         Next
 
@@ -43,13 +43,13 @@ Partial Public Class insatu
                     For ab = 0 To 20
                         ' Rows match on thickness, type and finish code together. Two entries
                         ' differing only in finish code are both kept.
-                        If mh.CadData(aa, 9) = btb(ab, 0) And mh.CadData(aa, 10) = btb(ab, 1) AndAlso mh.CadData(aa, 15) = btb(ab, 3) Then
+                        If mh.CadData(aa, 9) = KabeSiyoTable(ab, 0) And mh.CadData(aa, 10) = KabeSiyoTable(ab, 1) AndAlso mh.CadData(aa, 15) = KabeSiyoTable(ab, 3) Then
                             GoTo tn1
                         End If
                     Next
-                    btb(ac, 0) = mh.CadData(aa, 9)
-                    btb(ac, 1) = mh.CadData(aa, 10)
-                    btb(ac, 3) = mh.CadData(aa, 15)
+                    KabeSiyoTable(ac, 0) = mh.CadData(aa, 9)
+                    KabeSiyoTable(ac, 1) = mh.CadData(aa, 10)
+                    KabeSiyoTable(ac, 3) = mh.CadData(aa, 15)
 
                     ac = ac + 1
                     ' This Exit For leaves the line loop, so lines after the 21st distinct entry
@@ -61,117 +61,117 @@ tn1:
             Next
         End If
         ' This is 0 when no wall lines exist, and the loops below then do not run.
-        btc = ac
+        KabeSiyoTableCount = ac
 
         'フラグ変換
-        For aa = 0 To btc - 1
+        For aa = 0 To KabeSiyoTableCount - 1
             ' Rows are keyed on thickness in steps of 0.5 from 0.5 to 5. A thickness or type not
             ' listed leaves column 2 at the 0 set above.
-            Select Case btb(aa, 0)
+            Select Case KabeSiyoTable(aa, 0)
                 ' A thickness of 0.5 gets btv whatever its type, including 30.
                 Case 0.5
                     'Tutakami（柱このみ）
-                    btb(aa, 2) = btv
+                    KabeSiyoTable(aa, 2) = btv
                 Case 1
                     ' Types 1 and 2 share a description, so rows differing only in finish code
                     ' print the same text.
-                    If btb(aa, 1) = 1 Or btb(aa, 1) = 2 Then
-                        btb(aa, 2) = ml.Μт
-                    ElseIf btb(aa, 1) = 4 Then
-                        btb(aa, 2) = ml.Μу
-                    ElseIf btb(aa, 1) = 30 Then
+                    If KabeSiyoTable(aa, 1) = 1 Or KabeSiyoTable(aa, 1) = 2 Then
+                        KabeSiyoTable(aa, 2) = ml.Μт
+                    ElseIf KabeSiyoTable(aa, 1) = 4 Then
+                        KabeSiyoTable(aa, 2) = ml.Μу
+                    ElseIf KabeSiyoTable(aa, 1) = 30 Then
                         GoTo tn2
                     End If
                 Case 1.5
-                    If btb(aa, 1) = 1 Or btb(aa, 1) = 2 Then
-                        btb(aa, 2) = ml.Μф
-                    ElseIf btb(aa, 1) = 4 Then
-                        btb(aa, 2) = ml.Μу
-                    ElseIf btb(aa, 1) = 5 Or btb(aa, 1) = 6 Then
-                        btb(aa, 2) = ml.Μч & btv
-                    ElseIf btb(aa, 1) = 8 Then
-                        btb(aa, 2) = ml.Μц & btv
-                    ElseIf btb(aa, 1) = 30 Then
+                    If KabeSiyoTable(aa, 1) = 1 Or KabeSiyoTable(aa, 1) = 2 Then
+                        KabeSiyoTable(aa, 2) = ml.Μф
+                    ElseIf KabeSiyoTable(aa, 1) = 4 Then
+                        KabeSiyoTable(aa, 2) = ml.Μу
+                    ElseIf KabeSiyoTable(aa, 1) = 5 Or KabeSiyoTable(aa, 1) = 6 Then
+                        KabeSiyoTable(aa, 2) = ml.Μч & btv
+                    ElseIf KabeSiyoTable(aa, 1) = 8 Then
+                        KabeSiyoTable(aa, 2) = ml.Μц & btv
+                    ElseIf KabeSiyoTable(aa, 1) = 30 Then
                         GoTo tn2
                     End If
                 Case 2
-                    If btb(aa, 1) = 1 Or btb(aa, 1) = 2 Then
-                        btb(aa, 2) = ml.ttm
-                    ElseIf btb(aa, 1) = 3 Then
-                        btb(aa, 2) = ml.Μш
-                    ElseIf btb(aa, 1) = 4 Then
-                        btb(aa, 2) = ml.Μу
-                    ElseIf btb(aa, 1) = 5 Or btb(aa, 1) = 6 Then
-                        btb(aa, 2) = ml.Μщ & btv
-                    ElseIf btb(aa, 1) = 8 Then
-                        btb(aa, 2) = ml.Μц & btv
-                    ElseIf btb(aa, 1) = 30 Then
+                    If KabeSiyoTable(aa, 1) = 1 Or KabeSiyoTable(aa, 1) = 2 Then
+                        KabeSiyoTable(aa, 2) = ml.ttm
+                    ElseIf KabeSiyoTable(aa, 1) = 3 Then
+                        KabeSiyoTable(aa, 2) = ml.Μш
+                    ElseIf KabeSiyoTable(aa, 1) = 4 Then
+                        KabeSiyoTable(aa, 2) = ml.Μу
+                    ElseIf KabeSiyoTable(aa, 1) = 5 Or KabeSiyoTable(aa, 1) = 6 Then
+                        KabeSiyoTable(aa, 2) = ml.Μщ & btv
+                    ElseIf KabeSiyoTable(aa, 1) = 8 Then
+                        KabeSiyoTable(aa, 2) = ml.Μц & btv
+                    ElseIf KabeSiyoTable(aa, 1) = 30 Then
                         GoTo tn2
                     End If
                 Case 2.5
-                    If btb(aa, 1) = 4 Then
-                        btb(aa, 2) = ml.njo
-                    ElseIf btb(aa, 1) = 5 Or btb(aa, 1) = 6 Then
-                        btb(aa, 2) = ml.Μъ & btv
-                    ElseIf btb(aa, 1) = 7 Then
-                        btb(aa, 2) = ml.Μы & btv
-                    ElseIf btb(aa, 1) = 8 Then
-                        btb(aa, 2) = ml.Μц & btv
-                    ElseIf btb(aa, 1) = 9 Or btb(aa, 1) = 10 Then
-                        btb(aa, 2) = ml.Μь
-                    ElseIf btb(aa, 1) = 30 Then
+                    If KabeSiyoTable(aa, 1) = 4 Then
+                        KabeSiyoTable(aa, 2) = ml.njo
+                    ElseIf KabeSiyoTable(aa, 1) = 5 Or KabeSiyoTable(aa, 1) = 6 Then
+                        KabeSiyoTable(aa, 2) = ml.Μъ & btv
+                    ElseIf KabeSiyoTable(aa, 1) = 7 Then
+                        KabeSiyoTable(aa, 2) = ml.Μы & btv
+                    ElseIf KabeSiyoTable(aa, 1) = 8 Then
+                        KabeSiyoTable(aa, 2) = ml.Μц & btv
+                    ElseIf KabeSiyoTable(aa, 1) = 9 Or KabeSiyoTable(aa, 1) = 10 Then
+                        KabeSiyoTable(aa, 2) = ml.Μь
+                    ElseIf KabeSiyoTable(aa, 1) = 30 Then
                         GoTo tn2
                     End If
                 Case 3
-                    If btb(aa, 1) = 1 Or btb(aa, 1) = 2 Then
-                        btb(aa, 2) = ml.Μэ
-                    ElseIf btb(aa, 1) = 3 Then
-                        btb(aa, 2) = ml.Μю
-                    ElseIf btb(aa, 1) = 8 Then
-                        btb(aa, 2) = ml.Μя & btv
-                    ElseIf btb(aa, 1) = 9 Or btb(aa, 1) = 10 Then
-                        btb(aa, 2) = ml.Μё
-                    ElseIf btb(aa, 1) = 30 Then
+                    If KabeSiyoTable(aa, 1) = 1 Or KabeSiyoTable(aa, 1) = 2 Then
+                        KabeSiyoTable(aa, 2) = ml.Μэ
+                    ElseIf KabeSiyoTable(aa, 1) = 3 Then
+                        KabeSiyoTable(aa, 2) = ml.Μю
+                    ElseIf KabeSiyoTable(aa, 1) = 8 Then
+                        KabeSiyoTable(aa, 2) = ml.Μя & btv
+                    ElseIf KabeSiyoTable(aa, 1) = 9 Or KabeSiyoTable(aa, 1) = 10 Then
+                        KabeSiyoTable(aa, 2) = ml.Μё
+                    ElseIf KabeSiyoTable(aa, 1) = 30 Then
                         GoTo tn2
                     End If
                 Case 3.5
-                    If btb(aa, 1) = 5 Or btb(aa, 1) = 6 Then
-                        btb(aa, 2) = ml.Μђ & btv
-                    ElseIf btb(aa, 1) = 7 Then
-                        btb(aa, 2) = ml.Μѓ & btv
-                    ElseIf btb(aa, 1) = 9 Or btb(aa, 1) = 10 Then
-                        btb(aa, 2) = ml.Μё
-                    ElseIf btb(aa, 1) = 11 Then
-                        btb(aa, 2) = ml.Μє
-                    ElseIf btb(aa, 1) = 30 Then
+                    If KabeSiyoTable(aa, 1) = 5 Or KabeSiyoTable(aa, 1) = 6 Then
+                        KabeSiyoTable(aa, 2) = ml.Μђ & btv
+                    ElseIf KabeSiyoTable(aa, 1) = 7 Then
+                        KabeSiyoTable(aa, 2) = ml.Μѓ & btv
+                    ElseIf KabeSiyoTable(aa, 1) = 9 Or KabeSiyoTable(aa, 1) = 10 Then
+                        KabeSiyoTable(aa, 2) = ml.Μё
+                    ElseIf KabeSiyoTable(aa, 1) = 11 Then
+                        KabeSiyoTable(aa, 2) = ml.Μє
+                    ElseIf KabeSiyoTable(aa, 1) = 30 Then
                         GoTo tn2
                     End If
                 Case 4
-                    If btb(aa, 1) = 3 Then
-                        btb(aa, 2) = ml.Μѕ
-                    ElseIf btb(aa, 1) = 9 Or btb(aa, 1) = 10 Then
-                        btb(aa, 2) = ml.Μі
-                    ElseIf btb(aa, 1) = 14 Or btb(aa, 1) = 15 Then
-                        btb(aa, 2) = ml.Μї
-                    ElseIf btb(aa, 1) = 30 Then
+                    If KabeSiyoTable(aa, 1) = 3 Then
+                        KabeSiyoTable(aa, 2) = ml.Μѕ
+                    ElseIf KabeSiyoTable(aa, 1) = 9 Or KabeSiyoTable(aa, 1) = 10 Then
+                        KabeSiyoTable(aa, 2) = ml.Μі
+                    ElseIf KabeSiyoTable(aa, 1) = 14 Or KabeSiyoTable(aa, 1) = 15 Then
+                        KabeSiyoTable(aa, 2) = ml.Μї
+                    ElseIf KabeSiyoTable(aa, 1) = 30 Then
                         GoTo tn2
                     End If
                 Case 4.5
-                    If btb(aa, 1) = 7 Then
-                        btb(aa, 2) = ml.Μј & btv
-                    ElseIf btb(aa, 1) = 9 Or btb(aa, 1) = 10 Then
-                        btb(aa, 2) = ml.Μї
-                    ElseIf btb(aa, 1) = 12 Or btb(aa, 1) = 13 Then
-                        btb(aa, 2) = ml.Μљ & btv
-                    ElseIf btb(aa, 1) = 30 Then
+                    If KabeSiyoTable(aa, 1) = 7 Then
+                        KabeSiyoTable(aa, 2) = ml.Μј & btv
+                    ElseIf KabeSiyoTable(aa, 1) = 9 Or KabeSiyoTable(aa, 1) = 10 Then
+                        KabeSiyoTable(aa, 2) = ml.Μї
+                    ElseIf KabeSiyoTable(aa, 1) = 12 Or KabeSiyoTable(aa, 1) = 13 Then
+                        KabeSiyoTable(aa, 2) = ml.Μљ & btv
+                    ElseIf KabeSiyoTable(aa, 1) = 30 Then
                         GoTo tn2
                     End If
                 Case 5
-                    If btb(aa, 1) = 3 Then
-                        btb(aa, 2) = ml.Μњ
-                    ElseIf btb(aa, 1) = 12 Or btb(aa, 1) = 13 Then
-                        btb(aa, 2) = ml.Μћ & btv
-                    ElseIf btb(aa, 1) = 30 Then
+                    If KabeSiyoTable(aa, 1) = 3 Then
+                        KabeSiyoTable(aa, 2) = ml.Μњ
+                    ElseIf KabeSiyoTable(aa, 1) = 12 Or KabeSiyoTable(aa, 1) = 13 Then
+                        KabeSiyoTable(aa, 2) = ml.Μћ & btv
+                    ElseIf KabeSiyoTable(aa, 1) = 30 Then
                         GoTo tn2
                     End If
             End Select
@@ -181,68 +181,68 @@ tn1:
 tn2:
             ' Type 30 rows are described by finish code 0 to 20 alone. Any other code leaves
             ' column 2 as it was.
-            If btb(aa, 3) = 0 Then
-                btb(aa, 2) = ml.mwc
+            If KabeSiyoTable(aa, 3) = 0 Then
+                KabeSiyoTable(aa, 2) = ml.mwc
             End If
-            If btb(aa, 3) = 1 Then
-                btb(aa, 2) = ml.Μќ
+            If KabeSiyoTable(aa, 3) = 1 Then
+                KabeSiyoTable(aa, 2) = ml.Μќ
             End If
-            If btb(aa, 3) = 2 Then
-                btb(aa, 2) = ml.Μў
+            If KabeSiyoTable(aa, 3) = 2 Then
+                KabeSiyoTable(aa, 2) = ml.Μў
             End If
-            If btb(aa, 3) = 3 Then
-                btb(aa, 2) = ml.Μџ
+            If KabeSiyoTable(aa, 3) = 3 Then
+                KabeSiyoTable(aa, 2) = ml.Μџ
             End If
-            If btb(aa, 3) = 4 Then
-                btb(aa, 2) = ml.ΜҐ
+            If KabeSiyoTable(aa, 3) = 4 Then
+                KabeSiyoTable(aa, 2) = ml.ΜҐ
             End If
-            If btb(aa, 3) = 5 Then
-                btb(aa, 2) = ml.Μґ
+            If KabeSiyoTable(aa, 3) = 5 Then
+                KabeSiyoTable(aa, 2) = ml.Μґ
             End If
-            If btb(aa, 3) = 6 Then
-                btb(aa, 2) = ml.ΜҒ
+            If KabeSiyoTable(aa, 3) = 6 Then
+                KabeSiyoTable(aa, 2) = ml.ΜҒ
             End If
-            If btb(aa, 3) = 7 Then
-                btb(aa, 2) = ml.Μғ
+            If KabeSiyoTable(aa, 3) = 7 Then
+                KabeSiyoTable(aa, 2) = ml.Μғ
             End If
-            If btb(aa, 3) = 8 Then
-                btb(aa, 2) = ml.ΜҖ
+            If KabeSiyoTable(aa, 3) = 8 Then
+                KabeSiyoTable(aa, 2) = ml.ΜҖ
             End If
-            If btb(aa, 3) = 9 Then
-                btb(aa, 2) = ml.Μҗ
+            If KabeSiyoTable(aa, 3) = 9 Then
+                KabeSiyoTable(aa, 2) = ml.Μҗ
             End If
-            If btb(aa, 3) = 10 Then
-                btb(aa, 2) = ml.ΜҚ
+            If KabeSiyoTable(aa, 3) = 10 Then
+                KabeSiyoTable(aa, 2) = ml.ΜҚ
             End If
-            If btb(aa, 3) = 11 Then
-                btb(aa, 2) = ml.Μқ
+            If KabeSiyoTable(aa, 3) = 11 Then
+                KabeSiyoTable(aa, 2) = ml.Μқ
             End If
-            If btb(aa, 3) = 12 Then
-                btb(aa, 2) = ml.ΜҜ
+            If KabeSiyoTable(aa, 3) = 12 Then
+                KabeSiyoTable(aa, 2) = ml.ΜҜ
             End If
-            If btb(aa, 3) = 13 Then
-                btb(aa, 2) = ml.Μҝ
+            If KabeSiyoTable(aa, 3) = 13 Then
+                KabeSiyoTable(aa, 2) = ml.Μҝ
             End If
-            If btb(aa, 3) = 14 Then
-                btb(aa, 2) = ml.ΜҢ
+            If KabeSiyoTable(aa, 3) = 14 Then
+                KabeSiyoTable(aa, 2) = ml.ΜҢ
             End If
-            If btb(aa, 3) = 15 Then
-                btb(aa, 2) = ml.Μң
+            If KabeSiyoTable(aa, 3) = 15 Then
+                KabeSiyoTable(aa, 2) = ml.Μң
             End If
-            If btb(aa, 3) = 16 Then
-                btb(aa, 2) = ml.ΜҮ
+            If KabeSiyoTable(aa, 3) = 16 Then
+                KabeSiyoTable(aa, 2) = ml.ΜҮ
             End If
-            If btb(aa, 3) = 17 Then
-                btb(aa, 2) = ml.Μү
+            If KabeSiyoTable(aa, 3) = 17 Then
+                KabeSiyoTable(aa, 2) = ml.Μү
             End If
-            If btb(aa, 3) = 18 Then
-                btb(aa, 2) = ml.ΜҰ
+            If KabeSiyoTable(aa, 3) = 18 Then
+                KabeSiyoTable(aa, 2) = ml.ΜҰ
             End If
-            If btb(aa, 3) = 19 Then
-                btb(aa, 2) = ml.Μұ
+            If KabeSiyoTable(aa, 3) = 19 Then
+                KabeSiyoTable(aa, 2) = ml.Μұ
             End If
-            If btb(aa, 3) = 20 Then
-                btb(aa, 2) = ml.ΜҲ
+            If KabeSiyoTable(aa, 3) = 20 Then
+                KabeSiyoTable(aa, 2) = ml.ΜҲ
             End If
 
         Next
@@ -251,16 +251,16 @@ tn2:
         ReDim aj(1), ai(1)
         ' Each pair is compared with the earlier row kept. Example: rows 0 and 3 both at 1.5 with
         ' types 1 and 2 give the same text, so row 3 is blanked.
-        For aa = 0 To btc - 2
-            For ab = aa + 1 To btc - 1
-                aj(0) = Val(btb(aa, 0))
-                aj(1) = Val(btb(ab, 0))
-                ai(0) = btb(aa, 2)
-                ai(1) = btb(ab, 2)
+        For aa = 0 To KabeSiyoTableCount - 2
+            For ab = aa + 1 To KabeSiyoTableCount - 1
+                aj(0) = Val(KabeSiyoTable(aa, 0))
+                aj(1) = Val(KabeSiyoTable(ab, 0))
+                ai(0) = KabeSiyoTable(aa, 2)
+                ai(1) = KabeSiyoTable(ab, 2)
                 ' An empty description is never matched. The thickness must also match, so the
                 ' same text at two thicknesses stays.
                 If ai(0) <> "" And ai(0) = ai(1) And aj(0) = aj(1) Then
-                    btb(ab, 2) = ""
+                    KabeSiyoTable(ab, 2) = ""
                 End If
             Next
         Next

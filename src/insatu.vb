@@ -23,12 +23,12 @@ Partial Public Class insatu
     ''' <summary>
     ''' VB array bounds are upper indexes, not lengths, so this array holds 41 elements, 0 to 40.
     ''' </summary>
-    Dim bor(40) As Object
-    Dim bos As Object
-    Dim bot As Object
-    Dim bou As String
-    Dim bov(2) As Single
-    Dim bow(2) As Single
+    Dim WrappedTextLines(40) As Object
+    Dim WrappedLineCount As Object
+    Dim WrapByteWidth As Object
+    Dim WrapSourceText As String
+    Dim BalanceJusokuRituX(2) As Single
+    Dim BalanceJusokuRituY(2) As Single
     Dim flag6 As Boolean = False
     Dim text3 As String
     Dim boz As Integer = 0
@@ -75,8 +75,8 @@ Partial Public Class insatu
     Dim flag13 As Boolean
     Dim bqf As Boolean
     Dim number18 As Integer
-    Dim bqh As Integer
-    Dim bqi As Integer
+    Dim SplitTableLastColumn As Integer
+    Dim SplitTableColumnOffset As Integer
     Dim bqj As Boolean
     Dim item9 As Object
     Dim item10 As Object
@@ -171,7 +171,7 @@ Partial Public Class insatu
     Dim item36 As Object
     Dim flag23 As Boolean
     ''' <summary>
-    ''' text5 and text6 start as empty strings rather than Nothing. text1, bou, text3, text4 and text7 start
+    ''' text5 and text6 start as empty strings rather than Nothing. text1, WrapSourceText, text3, text4 and text7 start
     ''' as Nothing.
     ''' </summary>
     Dim text5 As String = ""

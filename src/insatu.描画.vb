@@ -31,7 +31,7 @@ Partial Public Class insatu
         bpl = 1
         bpn = 1
         brj = 1
-        btg = 1
+        RunningPageNo = 1
         bqg = 0
         YukaKukakuHoko = 1
     End Sub
@@ -42,9 +42,9 @@ Partial Public Class insatu
     ''' </summary>
     Private Sub PrintDocument4_PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs) Handles PrintDocument4.PrintPage
         If 引継ぎ元 Is PrintDocument2 Then
-            PrintDocument1_PrintPage_1(sender, e)
-        ElseIf 引継ぎ元 Is PrintDocument3 Then
             PrintDocument2_PrintPage(sender, e)
+        ElseIf 引継ぎ元 Is PrintDocument3 Then
+            PrintDocument3_PrintPage(sender, e)
         Else
             PrintDocument1_PrintPage(sender, e)
         End If
@@ -53,20 +53,20 @@ Partial Public Class insatu
     ''' <summary>
     ''' Works out the joints of every frame line for the printout when the plan has grid lines in
     ''' both directions: the result tables are cleared (unless in continuation mode), the axis
-    ''' tables built, then the X lines (tbg), the Y lines (tbh) and the inclined lines (tbi).
+    ''' tables built, then the X lines (CalcSetugoKekkaXLines), the Y lines (CalcSetugoKekkaYLines) and the inclined lines (CalcSetugoKekkaNanameLines).
     ''' </summary>
-    Private Sub tbd()
+    Private Sub CalcSetugoKekkaAllLines()
         KekkaClear()
         施工範囲読込()
-        tbg()
-        tbh()
-        tbi()
+        CalcSetugoKekkaXLines()
+        CalcSetugoKekkaYLines()
+        CalcSetugoKekkaNanameLines()
     End Sub
 
     ''' <summary>
-    ''' Fills KenkokuSetugo1 and KenkokuSetugo2 for the frame line being printed, as tbg, tbh and tbi
+    ''' Fills KenkokuSetugo1 and KenkokuSetugo2 for the frame line being printed, as CalcSetugoKekkaXLines, CalcSetugoKekkaYLines and CalcSetugoKekkaNanameLines
     ''' do for each line in turn: JikuHyoji 1 is the X line YTori, 2 the Y line XTori and 3 the
-    ''' inclined line NTori. The joint strengths follow (tbb), and mh.KenkokuSetugoCount holds the
+    ''' inclined line NTori. The joint strengths follow (RunSetugoKeisanAll), and mh.KenkokuSetugoCount holds the
     ''' number of rows.
     ''' </summary>
     Private Sub 施工範囲決定()
@@ -80,25 +80,25 @@ Partial Public Class insatu
         Select Case mh.JikuHyoji
             Case 1
                 mh.WidthSantei()
-                tbk()
+                FillKenkokuSetugoXLine()
             Case 2
                 mh.WidthSantei()
-                tbl()
+                FillKenkokuSetugoYLine()
             Case 3
-                tbm()
+                FillKenkokuSetugoNanameLine()
         End Select
-        tbb()
+        RunSetugoKeisanAll()
     End Sub
 
     ''' <summary>
     ''' Fills KenkokuSetugo1 (lines of group 1) and KenkokuSetugo2 (group 2) for the inclined grid
-    ''' line NTori, as tbk does for an X line: one row per wall end on that line, rows from 1, with
-    ''' x in column 1 and y in column 16 (where tbi looks for them), the wall starting there in
+    ''' line NTori, as FillKenkokuSetugoXLine does for an X line: one row per wall end on that line, rows from 1, with
+    ''' x in column 1 and y in column 16 (where CalcSetugoKekkaNanameLines looks for them), the wall starting there in
     ''' columns 2, 3 and 27, the wall ending there in 4, 5 and 28, and ml.lnv in column 15. The
-    ''' rating is tbk's: the larger of column 13 and column 6 (column 5 above 3.2) or column 9.
+    ''' rating is FillKenkokuSetugoXLine's: the larger of column 13 and column 6 (column 5 above 3.2) or column 9.
     ''' mh.KenkokuSetugoCount gets the larger row count, at most 50.
     ''' </summary>
-    Private Sub tbm()
+    Private Sub FillKenkokuSetugoNanameLine()
         Dim i As Integer, k As Integer, r As Integer, s As Integer
         Dim n(2) As Integer
         Dim px As Double, py As Double, qx As Double, qy As Double, ln As Double
@@ -196,7 +196,7 @@ Partial Public Class insatu
     ''' top at 7500, on each grid axis that crosses the frame line, where 軸組図X線描画 labels it.
     ''' JikuHyoji 1 takes the type-1 axes at their X (column 1), JikuHyoji 2 the type-2 axes at their
     ''' Y (column 2); any other value draws none. It draws in the model units 軸組図描画 leaves set
-    ''' (Y upward, the frame bqk either side of 0), and an axis outside the frame is left out. In
+    ''' (Y upward, the frame PlanFrameHalfWidth either side of 0), and an axis outside the frame is left out. In
     ''' colour the line takes its label's colour: column 7 = 9 green, 2 red.
     ''' </summary>
     Private Sub 軸組図基準線描画(ByVal g As System.Drawing.Graphics)
@@ -214,7 +214,7 @@ Partial Public Class insatu
         For i = 1 To ma.mh.SinCount
             If ma.mh.SinData(i, 0) = 種別 Then
                 pos = Val(ma.mh.SinData(i, 種別))
-                If Math.Abs(pos) <= bqk Then
+                If Math.Abs(pos) <= PlanFrameHalfWidth Then
                     pn = New Pen(Brushes.Black)
                     If Checkカラー印刷.Checked = True Then
                         If ma.mh.SinData(i, 7) = 9 Then
@@ -275,18 +275,18 @@ Partial Public Class insatu
                 x = ma.mh.PLeft + 10 - sz.Width / 2
                 y = bqx - sz.Height / 2
                 g.DrawString(btv, fnt, Brushes.Black, x, y)
-                bou = 補足事項(n)
-                bot = 90
+                WrapSourceText = 補足事項(n)
+                WrapByteWidth = 90
                 Call txtwidthcheck()
-                For i = 1 To bos
-                    btv = bor(i - 1)
+                For i = 1 To WrappedLineCount
+                    btv = WrappedTextLines(i - 1)
                     sz = g.MeasureString(btv, fnt, 1000, sf)
                     x = ma.mh.PLeft + 25
                     y = bqx + 3.5 * (i - 1) - sz.Height / 2
                     g.DrawString(btv, fnt, Brushes.Black, x, y)
                 Next
-                If bos > 1 Then
-                    bqx = bqx + 3.5 * (bos - 1)
+                If WrappedLineCount > 1 Then
+                    bqx = bqx + 3.5 * (WrappedLineCount - 1)
                 End If
                 bqx = bqx + 4
                 linePen.Width = 0.3
