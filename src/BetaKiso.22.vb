@@ -297,22 +297,22 @@ Partial Public Class betakiso
             block部材No0 = -1
 
 
-            ' bia is blanked first, so rows left over from an earlier print cannot remain after
+            ' Print接地圧List is blanked first, so rows left over from an earlier print cannot remain after
             ' the packed rows.
             For n = 0 To 6
                 For p = 0 To 29
-                    bia(n, p) = ""
+                    Print接地圧List(n, p) = ""
                 Next
             Next
 
-            ' Non-empty rows are packed to the front of bia in their original order. block部材No0
+            ' Non-empty rows are packed to the front of Print接地圧List in their original order. block部材No0
             ' starts at -1, so the first copied row lands at 0: if only rows 1 and 4 have data,
-            ' they become bia(0, *) and bia(1, *).
+            ' they become Print接地圧List(0, *) and Print接地圧List(1, *).
             For n = 0 To 6
                 If Beta接地圧(n, 0) <> "" Then
                     block部材No0 = block部材No0 + 1
                     For p = 0 To 29
-                        bia(block部材No0, p) = Beta接地圧(n, p)
+                        Print接地圧List(block部材No0, p) = Beta接地圧(n, p)
                     Next
                 End If
             Next
@@ -346,16 +346,16 @@ Partial Public Class betakiso
 
             For n = 0 To 9
                 For p = 0 To 69
-                    bib(n, p) = ""
+                    PrintスラブList(n, p) = ""
                 Next
             Next
 
-            ' Slab rows are packed to the front of bib the same way, 70 columns each.
+            ' Slab rows are packed to the front of PrintスラブList the same way, 70 columns each.
             For n = 0 To 9
                 If Betaスラブ(n, 0) <> "" Then
                     block部材No0 = block部材No0 + 1
                     For p = 0 To 69
-                        bib(block部材No0, p) = Betaスラブ(n, p)
+                        PrintスラブList(block部材No0, p) = Betaスラブ(n, p)
                     Next
                 End If
             Next
@@ -380,16 +380,16 @@ Partial Public Class betakiso
 
             For n = 0 To 9
                 For p = 0 To 89
-                    bic(n, p) = ""
+                    Print基礎梁List(n, p) = ""
                 Next
             Next
 
-            ' Beam rows are packed to the front of bic, 90 columns each.
+            ' Beam rows are packed to the front of Print基礎梁List, 90 columns each.
             For n = 0 To 9
                 If Beta基礎梁(n, 0) <> "" Then
                     block部材No0 = block部材No0 + 1
                     For p = 0 To 89
-                        bic(block部材No0, p) = Beta基礎梁(n, p)
+                        Print基礎梁List(block部材No0, p) = Beta基礎梁(n, p)
                     Next
                 End If
             Next
@@ -414,16 +414,16 @@ Partial Public Class betakiso
 
             For n = 0 To 9
                 For p = 0 To 69
-                    bid(n, p) = ""
+                    Print人通口List(n, p) = ""
                 Next
             Next
 
-            ' Rows are packed to the front of bid, 70 columns each.
+            ' Rows are packed to the front of Print人通口List, 70 columns each.
             For n = 0 To 9
                 If Beta人通口(n, 0) <> "" Then
                     block部材No0 = block部材No0 + 1
                     For p = 0 To 69
-                        bid(block部材No0, p) = Beta人通口(n, p)
+                        Print人通口List(block部材No0, p) = Beta人通口(n, p)
                     Next
                 End If
             Next
@@ -450,13 +450,13 @@ ERR_SYORI:
 
     ''' <summary>
     ''' Copies the four stored tables into the lists that the print pages read, which have the
-    ''' same shapes: Beta接地圧 into bia, Betaスラブ into bib, Beta基礎梁 into bic and Beta人通口 into bid.
+    ''' same shapes: Beta接地圧 into Print接地圧List, Betaスラブ into PrintスラブList, Beta基礎梁 into Print基礎梁List and Beta人通口 into Print人通口List.
     ''' </summary>
     Private Sub betakisolist()
-        Array.Copy(Beta接地圧, bia, bia.Length)
-        Array.Copy(Betaスラブ, bib, bib.Length)
-        Array.Copy(Beta基礎梁, bic, bic.Length)
-        Array.Copy(Beta人通口, bid, bid.Length)
+        Array.Copy(Beta接地圧, Print接地圧List, Print接地圧List.Length)
+        Array.Copy(Betaスラブ, PrintスラブList, PrintスラブList.Length)
+        Array.Copy(Beta基礎梁, Print基礎梁List, Print基礎梁List.Length)
+        Array.Copy(Beta人通口, Print人通口List, Print人通口List.Length)
     End Sub
 
 End Class

@@ -59,7 +59,7 @@ Partial Public Class betakiso
         Q0 = Fix(Q0 + 0.9)
         Label風圧速q.Text = Q0
 
-        Call tam()
+        Call Clear風圧Results()
 
     End Sub
 
@@ -96,7 +96,7 @@ Partial Public Class betakiso
             End If  '2007.10.10以上Fix追加
             ' With roof type 3 the full h4 counts toward H; other roof types add only half of h4.
             ' Σh below always adds the full h4.
-            bii = True
+            見付面積Updating = True
             If Radio水平屋根形式3.Checked Then '01/09/02 屋根形式追加 
                 fHht = (Val(Text水平建物h0.Text) + Val(Text水平建物h1.Text) _
                    + Val(Text水平建物h2.Text) + Val(Text水平建物h3.Text) + Val(Text水平建物h4.Text))
@@ -172,7 +172,7 @@ Partial Public Class betakiso
                 Exit Sub
 
             End If  '2007.10.10以上Fix追加
-            bii = True
+            見付面積Updating = True
             If Radio水平屋根形式3.Checked Then
                 fHht = (Val(Text水平建物h0.Text) + Val(Text水平建物h1.Text) + Val(Text水平建物h2.Text) + Val(Text水平建物h4.Text))
                 Text水平建物H.Text = Format(Fix(fHht * 1000) / 1000, ma.ml.lmt())
@@ -233,7 +233,7 @@ Partial Public Class betakiso
         Text風圧2F張見付面積.BackColor = Color.White
         Text風圧軒桁見付面積.BackColor = Color.White
         Text風圧2F桁見付面積.BackColor = Color.White
-        bii = False
+        見付面積Updating = False
     End Sub
 
     '風圧係数計算click(-1.594~-2.380) 
@@ -295,7 +295,7 @@ Partial Public Class betakiso
         ' 10, Fix(75.9) = 75, shown as 0.75.
         Label風圧軒風圧力.Text = Format(Fix(Val(Label風圧速q.Text) * Val(Label風圧軒Cf.Text) / 10 + 0.9) / 100, ma.ml.kfa())
         Label風圧2F風圧力.Text = Format(Fix(Val(Label風圧速q.Text) * Val(Label風圧2FCf.Text) / 10 + 0.9) / 100, ma.ml.kfa())
-        Call tam()
+        Call Clear風圧Results()
     End Sub
     '6.風圧軒面積計算click(19 v1.74)
     Private Sub 風圧見付面積計算click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button風圧見付面積計算.Click
@@ -330,7 +330,7 @@ Partial Public Class betakiso
         End If
         ' Must be set before the area boxes are written. Otherwise each write fires the handler
         ' below and clears the other areas.
-        bii = True
+        見付面積Updating = True
 
         Dim w1, w2 As Single
         w1 = Val(Text風圧軒張見付縦.Text)
@@ -339,11 +339,11 @@ Partial Public Class betakiso
         w1 = Val(Text風圧軒桁見付縦.Text)
         w2 = Val(Text風圧軒桁見付巾.Text)
         Text風圧軒桁見付面積.Text = Format(Fix(w1 * w2 * 100 + 0.5) / 100, ma.ml.kfa())
-        ' For one storey, this returns after the eaves areas. tam() and the clearing of the
-        ' adopted labels below do not run on this path. bii is reset here because this exit skips
+        ' For one storey, this returns after the eaves areas. Clear風圧Results() and the clearing of the
+        ' adopted labels below do not run on this path. 見付面積Updating is reset here because this exit skips
         ' the reset at the end.
         If Radio水平階数1.Checked = True Then
-            bii = False
+            見付面積Updating = False
             Exit Sub
         End If
         w1 = Val(Text風圧2F張見付縦.Text)
@@ -353,10 +353,10 @@ Partial Public Class betakiso
         w2 = Val(Text風圧2F桁見付巾.Text)
         Text風圧2F桁見付面積.Text = Format(Fix(w1 * w2 * 100 + 0.5) / 100, ma.ml.kfa())
         ' Runs after all four areas are written, so it sees the new values.
-        tam()
+        Clear風圧Results()
         Label水平採用Whw11.Text = ""
         Label水平採用Whw21.Text = ""
-        bii = False
+        見付面積Updating = False
     End Sub
 
 
@@ -365,7 +365,7 @@ Partial Public Class betakiso
     Text風圧軒張見付縦.TextChanged, Text風圧軒張見付巾.TextChanged, Text風圧軒桁見付縦.TextChanged, Text風圧軒桁見付巾.TextChanged, _
     Text風圧軒張見付面積.TextChanged, Text風圧2F張見付面積.TextChanged, Text風圧軒桁見付面積.TextChanged, Text風圧2F桁見付面積.TextChanged
         ' Skipped while the area button is writing its results.
-        If bii Then Exit Sub
+        If 見付面積Updating Then Exit Sub
         ' With the swap box checked, areas the user typed are kept. Otherwise any edit to a
         ' dimension or area clears all four, so a stale area cannot remain after its dimensions
         ' change.
@@ -375,7 +375,7 @@ Partial Public Class betakiso
             Text風圧軒桁見付面積.Text = ""
             Text風圧2F桁見付面積.Text = ""
         End If
-        Call tam()
+        Call Clear風圧Results()
         ' The adopted values depend on these areas, so they are cleared on every edit.
         Label水平採用Whw11.Text = ""
         Label水平採用Whw21.Text = ""

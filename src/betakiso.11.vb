@@ -160,7 +160,7 @@ Partial Public Class betakiso
 
         End If
 
-        Call tam()
+        Call Clear風圧Results()
     End Sub
 
     ''' <summary>
@@ -229,7 +229,7 @@ Partial Public Class betakiso
         ' Val returns 0 for blank or non-numeric text, so this also stops an empty Z1 before the
         ' division by Zbk1 below.
         If Val(Label水平スラブZ1.Text) = 0 Then
-            MessageBox.Show(mlg("まず、基礎おさえからの長さを", "Z2　or　Z22(>0）"), ml.msp(), MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(TwoLineMessage("まず、基礎おさえからの長さを", "Z2　or　Z22(>0）"), ml.msp(), MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
             Exit Sub
         End If
         ' A two-storey building needs all four areas. A one-storey building needs only the
@@ -238,20 +238,20 @@ Partial Public Class betakiso
             ' Blank area fields read as 0 here. In entry mode the checkbox clears the areas, so
             ' this fails until they are typed in.
             If Val(Text風圧軒張見付面積.Text) = 0 Or Val(Text風圧2F張見付面積.Text) = 0 Then
-                MessageBox.Show(mlg("「軒桁見付面積」以外は計算ボタンを押して初めて結果は表示されます。別途入力して下さい", "「見付面積」入替にチェックが入っている場合は入力して下さい"), ml.msp(), MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(TwoLineMessage("「軒桁見付面積」以外は計算ボタンを押して初めて結果は表示されます。別途入力して下さい", "「見付面積」入替にチェックが入っている場合は入力して下さい"), ml.msp(), MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 Exit Sub
             End If
             If Val(Text風圧軒桁見付面積.Text) = 0 Or Val(Text風圧2F桁見付面積.Text) = 0 Then
-                MessageBox.Show(mlg("「軒桁見付面積」以外は計算ボタンを押して初めて結果は表示されます。別途入力して下さい", "「見付面積」入替にチェックが入っている場合は入力して下さい"), ml.msp(), MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(TwoLineMessage("「軒桁見付面積」以外は計算ボタンを押して初めて結果は表示されます。別途入力して下さい", "「見付面積」入替にチェックが入っている場合は入力して下さい"), ml.msp(), MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 Exit Sub
             End If
         ElseIf Radio水平階数1.Checked = True Then
             If Val(Text風圧軒張見付面積.Text) = 0 Then
-                MessageBox.Show(mlg("「軒桁見付面積」以外は計算ボタンを押して初めて結果は表示されます。別途入力して下さい", "「見付面積」入替にチェックが入っている場合は入力して下さい"), ml.msp(), MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(TwoLineMessage("「軒桁見付面積」以外は計算ボタンを押して初めて結果は表示されます。別途入力して下さい", "「見付面積」入替にチェックが入っている場合は入力して下さい"), ml.msp(), MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 Exit Sub
             End If
             If Val(Text風圧軒桁見付面積.Text) = 0 Then
-                MessageBox.Show(mlg("「軒桁見付面積」以外は計算ボタンを押して初めて結果は表示されます。別途入力して下さい", "「見付面積」入替にチェックが入っている場合は入力して下さい"), ml.msp(), MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(TwoLineMessage("「軒桁見付面積」以外は計算ボタンを押して初めて結果は表示されます。別途入力して下さい", "「見付面積」入替にチェックが入っている場合は入力して下さい"), ml.msp(), MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 Exit Sub
             End If
         End If
@@ -328,7 +328,7 @@ Partial Public Class betakiso
     Private Sub Button地震せん断力複写_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button地震せん断力複写.Click
         If KeisanHoho = 11 Then
             If maincad.LabelＰeR層.Text = "" Then
-                MessageBox.Show(mlg("まず、『Ｐe』を計算して下さい", "bandingbox-pe-click"), ml.msp(), MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(TwoLineMessage("まず、『Ｐe』を計算して下さい", "bandingbox-pe-click"), ml.msp(), MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 Exit Sub
             End If
 
@@ -377,17 +377,17 @@ Partial Public Class betakiso
         Label水平採用Whe21.Text = ""
 
         If Val(Label水平スラブZ1.Text) = 0 Then
-            MessageBox.Show(mlg("まず、基礎おさえからの長さを", "Z2　or　Z22(>0）"), ml.msp(), MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+            MessageBox.Show(TwoLineMessage("まず、基礎おさえからの長さを", "Z2　or　Z22(>0）"), ml.msp(), MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
             Exit Sub
         End If
         If Radio水平階数2.Checked = True Then
             If Val(Text地震軒Qe.Text) = 0 Or Val(Text地震2FQe.Text) = 0 Then
-                MessageBox.Show(mlg("まず、Qeを入力してください", "Qe"), ml.msp(), MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(TwoLineMessage("まず、Qeを入力してください", "Qe"), ml.msp(), MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 Exit Sub
             End If
         ElseIf Radio水平階数1.Checked = True Then
             If Val(Text地震軒Qe.Text) = 0 Then
-                MessageBox.Show(mlg("まず、Qeを入力してください", "Qe"), ml.msp(), MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                MessageBox.Show(TwoLineMessage("まず、Qeを入力してください", "Qe"), ml.msp(), MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 Exit Sub
             End If
         End If
@@ -536,7 +536,7 @@ Partial Public Class betakiso
     ''' Builds a two-part warning: the instruction on the first line and the item it concerns on
     ''' the second.
     ''' </summary>
-    Private Function mlg(ByVal s1 As String, ByVal s2 As String) As String
+    Private Function TwoLineMessage(ByVal s1 As String, ByVal s2 As String) As String
         Return s1 & vbCrLf & s2
     End Function
 End Class

@@ -15,10 +15,10 @@ Partial Public Class betakiso
             Application.Exit()
         End If
     End Sub
-    Private Sub tad()
-        ' bii stays True while the fields are filled from saved data and is reset only at the end.
+    Private Sub Load水平荷重Fields()
+        ' 見付面積Updating stays True while the fields are filled from saved data and is reset only at the end.
         ' An exception partway through leaves it True.
-        bii = True
+        見付面積Updating = True
         If ma.mh.Beta水平荷重(72) = ma.ml.mxc() Then
             Check風圧見付面積入替.Checked = True
         Else
@@ -215,7 +215,7 @@ Partial Public Class betakiso
         Else
             Label水平採用Wh.Text = Format(Val(ma.mh.Beta水平荷重(63)), ma.ml.kfa())
         End If
-        bii = False
+        見付面積Updating = False
     End Sub
     ''' <summary>
     ''' This follows the same rule as tac: bio must contain ma.ml.nsq() or the application exits,
@@ -230,7 +230,7 @@ Partial Public Class betakiso
             Application.Exit()
         End If
     End Sub
-    Private Sub taf()
+    Private Sub Set水平荷重Defaults()
         Radio水平建物形式1.Checked = True
         Radio水平屋根形式1.Checked = True
         Text水平スラブL11.Text = ""

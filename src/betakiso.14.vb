@@ -123,7 +123,7 @@ Partial Public Class betakiso
             allowStress = 21.5
         End If
 
-        If Me.bjh = 0 Then
+        If Me.スラブ計算条件 = 0 Then
             Me.Labelスラブ断面長Wx2.Text = Format(longWx, ma.ml.kfa())
             Me.Labelスラブ断面長Wx1.Text = ""
             Me.Labelスラブ断面長Wx3.Text = ""
@@ -132,8 +132,8 @@ Partial Public Class betakiso
             longM2 = CSng(longWx * shortSpan ^ 2 / 18)
             longM3 = CSng(longWy * shortSpan ^ 2 / 24)
             longM4 = CSng(longWy * shortSpan ^ 2 / 36)
-        ElseIf Me.bjh = 1 Or Me.bjh = 2 Then
-            If Me.bjj = True Then
+        ElseIf Me.スラブ計算条件 = 1 Or Me.スラブ計算条件 = 2 Then
+            If Me.スラブ公式図表Switched = True Then
                 Me.Labelスラブ断面長Wx2.Text = Format(longWx, ma.ml.kfa())
                 Me.Labelスラブ断面長Wx1.Text = ""
                 Me.Labelスラブ断面長Wx3.Text = ""
@@ -154,7 +154,7 @@ Partial Public Class betakiso
                 longM3 = CSng(Val(Me.Text係数My1.Text) * longWy * shortSpan ^ 2)
                 longM4 = CSng(Val(Me.Text係数My2.Text) * longWy * shortSpan ^ 2)
             End If
-        ElseIf Me.bjh = 3 Then
+        ElseIf Me.スラブ計算条件 = 3 Then
             Me.Labelスラブ断面長Wx2.Text = Format(longWx, ma.ml.kfa())
             Me.Labelスラブ断面長Wx1.Text = ""
             Me.Labelスラブ断面長Wx3.Text = ""
@@ -163,8 +163,8 @@ Partial Public Class betakiso
             longM2 = CSng(longWx * shortSpan ^ 2 / 18)
             longM3 = CSng(longWy * shortSpan ^ 2 / 12)
             longM4 = CSng(longWy * shortSpan ^ 2 / 36)
-        ElseIf Me.bjh = 4 Then
-            If Me.bjj = True Then
+        ElseIf Me.スラブ計算条件 = 4 Then
+            If Me.スラブ公式図表Switched = True Then
                 Me.Labelスラブ断面長Wx2.Text = Format(longWx, ma.ml.kfa())
                 Me.Labelスラブ断面長Wx1.Text = ""
                 Me.Labelスラブ断面長Wx3.Text = ""
@@ -183,8 +183,8 @@ Partial Public Class betakiso
                 longM3 = CSng(Val(Me.Text係数My1.Text) * longWy * shortSpan ^ 2)
                 longM4 = CSng(Val(Me.Text係数My2.Text) * longWy * shortSpan ^ 2)
             End If
-        ElseIf Me.bjh = 5 Then
-            If Me.bjj = True Then
+        ElseIf Me.スラブ計算条件 = 5 Then
+            If Me.スラブ公式図表Switched = True Then
                 Me.Labelスラブ断面長Wx2.Text = Format(longWx, ma.ml.kfa())
                 Me.Labelスラブ断面長Wx1.Text = ""
                 Me.Labelスラブ断面長Wx3.Text = ""
@@ -203,7 +203,7 @@ Partial Public Class betakiso
                 longM2 = CSng(Val(Me.Text係数Mx2.Text) * longWy * shortSpan ^ 2)
                 longM4 = CSng(Val(Me.Text係数My2.Text) * longWy * shortSpan ^ 2)
             End If
-        ElseIf Me.bjh = 6 Then
+        ElseIf Me.スラブ計算条件 = 6 Then
             Me.Labelスラブ断面長Wx2.Text = Format(longWx, ma.ml.kfa())
             Me.Labelスラブ断面長Wx1.Text = ""
             Me.Labelスラブ断面長Wx3.Text = ""
@@ -214,7 +214,7 @@ Partial Public Class betakiso
             longM2 = CSng(longWx * shortSpan ^ 2 / 8)
             longM3 = CSng(longWy * shortSpan ^ 2 / 12)
             longM4 = CSng(longWy * shortSpan ^ 2 / 27)
-        ElseIf Me.bjh = 7 Then
+        ElseIf Me.スラブ計算条件 = 7 Then
             Me.Labelスラブ断面長Wx2.Text = Format(longWx, ma.ml.kfa())
             Me.Labelスラブ断面長Wx1.Text = ""
             Me.Labelスラブ断面長Wx3.Text = ""
@@ -223,7 +223,7 @@ Partial Public Class betakiso
             longM2 = CSng(longWx * shortSpan ^ 2 / 8)
             longM3 = CSng(0)
             longM4 = CSng(longWy * shortSpan ^ 2 / 27)
-        ElseIf Me.bjh = 8 Then
+        ElseIf Me.スラブ計算条件 = 8 Then
             Me.Labelスラブ断面長Wx2.Text = Format(longWx, ma.ml.kfa())
             Me.Labelスラブ断面長Wx1.Text = ""
             Me.Labelスラブ断面長Wx3.Text = ""
@@ -232,7 +232,7 @@ Partial Public Class betakiso
             longM2 = CSng(longWx * shortSpan ^ 2 / 8)
             longM3 = CSng(0)
             longM4 = CSng(longWy * shortSpan ^ 2 / 27)
-        ElseIf Me.bjh = 9 Then
+        ElseIf Me.スラブ計算条件 = 9 Then
             Me.Labelスラブ断面長Wx2.Text = Format(longWy, ma.ml.kfa())
             Me.Labelスラブ断面長Wx1.Text = ""
             Me.Labelスラブ断面長Wx3.Text = ""
@@ -299,14 +299,14 @@ Partial Public Class betakiso
                 allowStress = 39
             End If
 
-            If Me.bjh = 0 Then
+            If Me.スラブ計算条件 = 0 Then
                 Me.Labelスラブ断面短Wx.Text = Format(shortWx, ma.ml.kfa())
                 shortM1 = CSng(shortWx * shortSpan ^ 2 / 12)
                 shortM2 = CSng(shortWx * shortSpan ^ 2 / 18)
                 shortM3 = CSng(shortWy * shortSpan ^ 2 / 24)
                 shortM4 = CSng(shortWy * shortSpan ^ 2 / 36)
-            ElseIf Me.bjh = 1 Or Me.bjh = 2 Then
-                If Me.bjj = True Then
+            ElseIf Me.スラブ計算条件 = 1 Or Me.スラブ計算条件 = 2 Then
+                If Me.スラブ公式図表Switched = True Then
                     Me.Labelスラブ断面短Wx.Text = Format(shortWx, ma.ml.kfa())
                     shortM1 = CSng(shortWx * shortSpan ^ 2 / 9)
                     shortM2 = CSng(shortWx * shortSpan ^ 2 / 18)
@@ -321,14 +321,14 @@ Partial Public Class betakiso
                     shortM3 = CSng(Val(Me.Text係数My1.Text) * shortWy * shortSpan ^ 2)
                     shortM4 = CSng(Val(Me.Text係数My2.Text) * shortWy * shortSpan ^ 2)
                 End If
-            ElseIf Me.bjh = 3 Then
+            ElseIf Me.スラブ計算条件 = 3 Then
                 Me.Labelスラブ断面短Wx.Text = Format(shortWx, ma.ml.kfa())
                 shortM1 = CSng(shortWx * shortSpan ^ 2 / 8)
                 shortM2 = CSng(shortWx * shortSpan ^ 2 / 18)
                 shortM3 = CSng(shortWy * shortSpan ^ 2 / 12)
                 shortM4 = CSng(shortWy * shortSpan ^ 2 / 36)
-            ElseIf Me.bjh = 4 Then
-                If Me.bjj = True Then
+            ElseIf Me.スラブ計算条件 = 4 Then
+                If Me.スラブ公式図表Switched = True Then
                     Me.Labelスラブ断面短Wx.Text = Format(shortWx, ma.ml.kfa())
                     shortM2 = CSng(shortWx * shortSpan ^ 2 / 8)
                     shortM3 = CSng(shortWy * shortSpan ^ 2 / 24)
@@ -339,8 +339,8 @@ Partial Public Class betakiso
                     shortM3 = CSng(Val(Me.Text係数My1.Text) * shortWy * shortSpan ^ 2)
                     shortM4 = CSng(Val(Me.Text係数My2.Text) * shortWy * shortSpan ^ 2)
                 End If
-            ElseIf Me.bjh = 5 Then
-                If Me.bjj = True Then
+            ElseIf Me.スラブ計算条件 = 5 Then
+                If Me.スラブ公式図表Switched = True Then
                     Me.Labelスラブ断面短Wx.Text = Format(shortWx, ma.ml.kfa())
                     shortM1 = CSng(shortWx * shortSpan ^ 2 / 12)
                     shortM2 = CSng(shortWx * shortSpan ^ 2 / 18)
@@ -351,25 +351,25 @@ Partial Public Class betakiso
                     shortM2 = CSng(Val(Me.Text係数Mx2.Text) * shortWy * shortSpan ^ 2)
                     shortM4 = CSng(Val(Me.Text係数My2.Text) * shortWy * shortSpan ^ 2)
                 End If
-            ElseIf Me.bjh = 6 Then
+            ElseIf Me.スラブ計算条件 = 6 Then
                 Me.Labelスラブ断面短Wx.Text = Format(shortWx, ma.ml.kfa())
                 shortM1 = CSng(0)
                 shortM2 = CSng(shortWx * shortSpan ^ 2 / 8)
                 shortM3 = CSng(shortWy * shortSpan ^ 2 / 12)
                 shortM4 = CSng(shortWy * shortSpan ^ 2 / 27)
-            ElseIf Me.bjh = 7 Then
+            ElseIf Me.スラブ計算条件 = 7 Then
                 Me.Labelスラブ断面短Wx.Text = Format(shortWx, ma.ml.kfa())
                 shortM1 = CSng(shortWx * shortSpan ^ 2 / 8)
                 shortM2 = CSng(shortWx * shortSpan ^ 2 / 8)
                 shortM3 = CSng(0)
                 shortM4 = CSng(shortWy * shortSpan ^ 2 / 27)
-            ElseIf Me.bjh = 8 Then
+            ElseIf Me.スラブ計算条件 = 8 Then
                 Me.Labelスラブ断面短Wx.Text = Format(shortWx, ma.ml.kfa())
                 shortM1 = CSng(0)
                 shortM2 = CSng(shortWx * shortSpan ^ 2 / 8)
                 shortM3 = CSng(0)
                 shortM4 = CSng(shortWy * shortSpan ^ 2 / 27)
-            ElseIf Me.bjh = 9 Then
+            ElseIf Me.スラブ計算条件 = 9 Then
                 Me.Labelスラブ断面短Wx.Text = Format(shortWy, ma.ml.kfa())
                 shortM1 = CSng(shortWy * shortSpan ^ 2 / 2)
                 shortM2 = CSng(0)
@@ -421,7 +421,7 @@ Partial Public Class betakiso
                 Me.Labelスラブ断面at4.Text = ""
             End If
         End If
-        Call Me.szx()
+        Call Me.ClearスラブDesignResults()
 
     End Sub
 End Class

@@ -201,8 +201,8 @@ Partial Public Class betakiso
                     MessageBox.Show(ml.suu, ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                     Exit Sub
                 End If
-                If bhx = True Then
-                    bhx = False
+                If スラブWLCopyその他Next = True Then
+                    スラブWLCopyその他Next = False
                     Textスラブ断面WL.Text = Format(Val(My.Forms.maincad.Text地耐力上屋その他.Text), ml.kfa)
                     ' The confirmation appears only when the copied value is nonzero, because Val
                     ' of an empty field gives 0.
@@ -210,7 +210,7 @@ Partial Public Class betakiso
                         MessageBox.Show(ml.Msgその他複写, ml.ғ, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                     End If
                 Else
-                    bhx = True
+                    スラブWLCopyその他Next = True
                     Textスラブ断面WL.Text = Format(Val(My.Forms.maincad.Text地耐力上屋平家.Text), ml.kfa)
                     If Val(Textスラブ断面WL.Text) > 0 Then
                         MessageBox.Show(ml.Msg平家複写, ml.ғ, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
@@ -229,14 +229,14 @@ Partial Public Class betakiso
                     MessageBox.Show(ml.suv, ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                     Exit Sub
                 End If
-                If bhx = True Then
-                    bhx = False
+                If スラブWLCopyその他Next = True Then
+                    スラブWLCopyその他Next = False
                     Textスラブ断面WL.Text = Format(Val(My.Forms.maincad.Text簡地耐力上屋その他.Text), ml.kfa)
                     If Val(Textスラブ断面WL.Text) > 0 Then
                         MessageBox.Show(ml.Msgその他複写, ml.ғ, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                     End If
                 Else
-                    bhx = True
+                    スラブWLCopyその他Next = True
                     Textスラブ断面WL.Text = Format(Val(My.Forms.maincad.Text簡地耐力上屋平家.Text), ml.kfa)
                     If Val(Textスラブ断面WL.Text) > 0 Then
                         MessageBox.Show(ml.Msg平家複写, ml.ғ, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)

@@ -4,7 +4,7 @@ Partial Public Class betakiso
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Validates the entries for the current bjn/bjm case, then computes end moments A/B, centre
+    ''' Validates the entries for the current 基礎梁状態No/基礎梁支持No case, then computes end moments A/B, centre
     ''' moment C and end shears A/B. Pass 1 gives long-term values and pass 2 gives short-term
     ''' values. Every rejected entry shows a warning and leaves all outputs unchanged.
     ''' </summary>
@@ -37,9 +37,9 @@ Partial Public Class betakiso
         Dim extraShearA As Single
         ' Every branch below assigns only some outputs, and the rest must read as 0.
         momentA = 0 : momentB = 0 : momentC = 0 : shearA = 0 : shearB = 0 : posX = 0 : extraMomentA = 0 : extraShearA = 0
-        ' Only bjn 1 to 5 use span, a1 and a2. Every other bjn value is checked against span3, w3
+        ' Only 基礎梁状態No 1 to 5 use span, a1 and a2. Every other 基礎梁状態No value is checked against span3, w3
         ' and a3 instead.
-        If bjn = 1 Or bjn = 2 Or bjn = 3 Or bjn = 4 Or bjn = 5 Then
+        If 基礎梁状態No = 1 Or 基礎梁状態No = 2 Or 基礎梁状態No = 3 Or 基礎梁状態No = 4 Or 基礎梁状態No = 5 Then
             If Val(Text基礎梁寸法.Text) = 0 Then
                 MessageBox.Show(ma.ml.sty, ma.ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 Exit Sub
@@ -48,7 +48,7 @@ Partial Public Class betakiso
                 MessageBox.Show(ma.ml.stz, ma.ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                 Exit Sub
             End If
-            If bjn = 1 Or bjn = 2 Or bjn = 3 Then
+            If 基礎梁状態No = 1 Or 基礎梁状態No = 2 Or 基礎梁状態No = 3 Then
                 If Check基礎梁同荷重.Checked = False Then
                     If Text基礎梁荷重w1.Text = "" Or Text基礎梁荷重w2.Text = "" Then
                         MessageBox.Show(ma.ml.sua, ma.ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
@@ -74,9 +74,9 @@ Partial Public Class betakiso
                     Exit Sub
                 End If
             End If
-            If bjn = 1 Then
+            If 基礎梁状態No = 1 Then
                 ' Greater than half the span is rejected. Less than half asks for confirmation,
-                ' and exactly half passes silently. bjn 2 to 4 instead reject any value of half
+                ' and exactly half passes silently. 基礎梁状態No 2 to 4 instead reject any value of half
                 ' the span or more.
                 If Val(Text基礎梁寸法a1.Text) > Val(Text基礎梁寸法.Text) / 2 Then
                     MessageBox.Show(ma.ml.sue, ma.ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
@@ -94,7 +94,7 @@ Partial Public Class betakiso
                         Exit Sub
                     End If
                 End If
-            ElseIf bjn = 2 Then
+            ElseIf 基礎梁状態No = 2 Then
                 If Val(Text基礎梁寸法a1.Text) > Val(Text基礎梁寸法.Text) / 2 Then
                     MessageBox.Show(ma.ml.sue, ma.ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                     Exit Sub
@@ -107,7 +107,7 @@ Partial Public Class betakiso
                     MessageBox.Show(ma.ml.suh, ma.ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                     Exit Sub
                 End If
-            ElseIf bjn = 3 Then
+            ElseIf 基礎梁状態No = 3 Then
                 If Val(Text基礎梁寸法a1.Text) >= Val(Text基礎梁寸法.Text) / 2 Then
                     MessageBox.Show(ma.ml.sui, ma.ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                     Exit Sub
@@ -116,12 +116,12 @@ Partial Public Class betakiso
                     MessageBox.Show(ma.ml.suh, ma.ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                     Exit Sub
                 End If
-            ElseIf bjn = 4 Then
+            ElseIf 基礎梁状態No = 4 Then
                 If Val(Text基礎梁寸法a1.Text) >= Val(Text基礎梁寸法.Text) / 2 Then
                     MessageBox.Show(ma.ml.sui, ma.ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                     Exit Sub
                 End If
-            ElseIf bjn = 5 Then
+            ElseIf 基礎梁状態No = 5 Then
                 If Val(Text基礎梁寸法a1.Text) > Val(Text基礎梁寸法.Text) / 2 Then
                     MessageBox.Show(ma.ml.sue, ma.ml.ª, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                     Exit Sub
@@ -196,7 +196,7 @@ Partial Public Class betakiso
             End If
             ' In pass 1 the moments use w3 alone, for example w3 = 10 and span3 = 4 give momentA =
             ' 13.33, shear 20 and momentC = 20.
-            If bjn = 0 Then
+            If 基礎梁状態No = 0 Then
                 If pass = 1 Then
                     momentA = w3 * (span3 ^ 2) / 12 ' マイナスの時は、中央部に最大曲げモーメント発生。この場合プラス側に取る。
                     momentB = momentA : shearA = w3 * span3 / 2 : shearB = shearA
@@ -209,44 +209,44 @@ Partial Public Class betakiso
                     shearB = shearA
                     momentC = w3 * a3 * (span3 ^ 2) / 8 '中央部に、最大曲げモーメント発生。プラス側。
                 End If
-            ElseIf bjm = 0 Then
-                If bjn = 1 Then
+            ElseIf 基礎梁支持No = 0 Then
+                If 基礎梁状態No = 1 Then
                     ' Here only the centre moment and the shears are set, and the end moments stay
                     ' at the 0 from the reset. For example, p1+p2 = 12 and span 4 gives momentC =
                     ' 16 and shear 12.
                     momentC = (p1 + p2) * (span ^ 2) / 12 ' マイナスの時は、中央部に最大曲げモーメント発生。この場合プラス側に取る。
                     shearA = (p1 + p2) * span / 4
                     shearB = shearA
-                ElseIf bjn = 2 Then
+                ElseIf 基礎梁状態No = 2 Then
                     ' At a2 = span/2 this term reduces to p2*span^2/12 and p2*span/4. That matches
-                    ' the bjn 1 formulas, so the a-dependent cases meet the full-length ones at
+                    ' the 基礎梁状態No 1 formulas, so the a-dependent cases meet the full-length ones at
                     ' the validation limit.
                     momentC = p1 * (span ^ 2) / 12 + p2 * (3 * span ^ 2 - 4 * a2 ^ 2) / 24
                     shearA = p1 * span / 4 + p2 * (span - a2) / 2
                     shearB = shearA
-                ElseIf bjn = 3 Then
+                ElseIf 基礎梁状態No = 3 Then
                     momentC = (p1 + p2) * (3 * span ^ 2 - 4 * a1 ^ 2) / 24
                     shearA = (p1 + p2) * (span - a1) / 2
                     shearB = shearA
-                ElseIf bjn = 4 Then
+                ElseIf 基礎梁状態No = 4 Then
                     momentC = p1 * (3 * span ^ 2 - 4 * a1 ^ 2) / 24
                     shearA = p1 * (span - a1) / 2
                     shearB = shearA
-                ElseIf bjn = 5 Then
+                ElseIf 基礎梁状態No = 5 Then
                     momentC = p1 * (span ^ 2) / 12 ' マイナスの時は、中央部に最大曲げモーメント発生。この場合プラス側に取る。
                     shearA = p1 * span / 4
                     shearB = shearA
                 End If
-            ElseIf bjm = 1 Then
-                If bjn = 1 Then
-                    ' Cases bjm 1 and 2 mirror each other with ends A and B swapped. The shear
+            ElseIf 基礎梁支持No = 1 Then
+                If 基礎梁状態No = 1 Then
+                    ' Cases 基礎梁支持No 1 and 2 mirror each other with ends A and B swapped. The shear
                     ' coefficients 21/64 and 11/64 sum to 1/2. With p1+p2 = 12 and span 4, that
                     ' gives 31.5 + 16.5 = 24 = 12*4/2. 11*Sqrt(11)/768 is about 0.0475.
                     momentA = 5 * (p1 + p2) * (span ^ 2) / 64
                     momentC = 11 * Math.Sqrt(11) * (p1 + p2) * (span ^ 2) / 768 '中央部に、最大曲げモーメント発生。プラス側。
                     shearB = 11 * (p1 + p2) * span / 64
                     shearA = 21 * (p1 + p2) * span / 64
-                ElseIf bjn = 2 Then
+                ElseIf 基礎梁状態No = 2 Then
                     extraMomentA = p2 * (span ^ 3 - 2 * a2 ^ 2 * span + a2 ^ 3) / (8 * span)
                     extraShearA = p2 * (5 * span ^ 3 - 4 * a2 * span ^ 2 - 2 * a2 ^ 2 * span + a2 ^ 3) / (8 * span ^ 2)
                     momentA = 5 * p1 * (span ^ 2) / 64 + extraMomentA
@@ -258,31 +258,31 @@ Partial Public Class betakiso
                     posX = shearA / p2 + a2 / 2
                     momentC = 11 * Math.Sqrt(11) * p1 * (span ^ 2) / 768 + shearA * posX - p2 * (3 * posX ^ 2 - 3 * a2 * posX + a2 ^ 2) / 6 - momentA
                     '中央部に、最大曲げモーメント発生。プラス側。
-                ElseIf bjn = 3 Then
+                ElseIf 基礎梁状態No = 3 Then
                     momentA = (p1 + p2) * (span ^ 3 - 2 * a1 ^ 2 * span + a1 ^ 3) / (8 * span)
                     shearB = (p1 + p2) * (3 * span ^ 3 - 4 * a1 * span ^ 2 + 2 * a1 ^ 2 * span - a1 ^ 3) / (8 * span ^ 2)
                     shearA = (p1 + p2) * (5 * span ^ 3 - 4 * a1 * span ^ 2 - 2 * a1 ^ 2 * span + a1 ^ 3) / (8 * span ^ 2)
                     posX = shearA / (p1 + p2) + a1 / 2
                     momentC = shearA * posX - (p1 + p2) * (3 * posX ^ 2 - 3 * a1 * posX + a1 ^ 2) / 6 - momentA
-                ElseIf bjn = 4 Then
+                ElseIf 基礎梁状態No = 4 Then
                     momentA = p1 * (span ^ 3 - 2 * a1 ^ 2 * span + a1 ^ 3) / (8 * span)
                     shearB = p1 * (3 * span ^ 3 - 4 * a1 * span ^ 2 + 2 * a1 ^ 2 * span - a1 ^ 3) / (8 * span ^ 2)
                     shearA = p1 * (5 * span ^ 3 - 4 * a1 * span ^ 2 - 2 * a1 ^ 2 * span + a1 ^ 3) / (8 * span ^ 2)
                     posX = shearA / p1 + a1 / 2
                     momentC = shearA * posX - p1 * (3 * posX ^ 2 - 3 * a1 * posX + a1 ^ 2) / 6 - momentA
-                ElseIf bjn = 5 Then
+                ElseIf 基礎梁状態No = 5 Then
                     momentA = 5 * p1 * (span ^ 2) / 64
                     momentC = 11 * Math.Sqrt(11) * p1 * (span ^ 2) / 768 '中央部に、最大曲げモーメント発生。プラス側。
                     shearB = 11 * p1 * span / 64
                     shearA = 21 * p1 * span / 64
                 End If
-            ElseIf bjm = 2 Then
-                If bjn = 1 Then
+            ElseIf 基礎梁支持No = 2 Then
+                If 基礎梁状態No = 1 Then
                     momentB = 5 * (p1 + p2) * (span ^ 2) / 64
                     momentC = 11 * Math.Sqrt(11) * (p1 + p2) * (span ^ 2) / 768 '中央部に、最大曲げモーメント発生。プラス側。
                     shearA = 11 * (p1 + p2) * span / 64
                     shearB = 21 * (p1 + p2) * span / 64
-                ElseIf bjn = 2 Then
+                ElseIf 基礎梁状態No = 2 Then
                     extraMomentA = p2 * (span ^ 3 - 2 * a2 ^ 2 * span + a2 ^ 3) / (8 * span)
                     extraShearA = p2 * (5 * span ^ 3 - 4 * a2 * span ^ 2 - 2 * a2 ^ 2 * span + a2 ^ 3) / (8 * span ^ 2)
                     momentB = 5 * p1 * (span ^ 2) / 64 + extraMomentA
@@ -291,26 +291,26 @@ Partial Public Class betakiso
                     posX = shearB / p2 + a2 / 2
                     momentC = 11 * Math.Sqrt(11) * p1 * (span ^ 2) / 768 + shearB * posX - p2 * (3 * posX ^ 2 - 3 * a2 * posX + a2 ^ 2) / 6 - momentB
                     '中央部に、最大曲げモーメント発生。プラス側。
-                ElseIf bjn = 3 Then
+                ElseIf 基礎梁状態No = 3 Then
                     momentB = (p1 + p2) * (span ^ 3 - 2 * a1 ^ 2 * span + a1 ^ 3) / (8 * span)
                     shearA = (p1 + p2) * (3 * span ^ 3 - 4 * a1 * span ^ 2 + 2 * a1 ^ 2 * span - a1 ^ 3) / (8 * span ^ 2)
                     shearB = (p1 + p2) * (5 * span ^ 3 - 4 * a1 * span ^ 2 - 2 * a1 ^ 2 * span + a1 ^ 3) / (8 * span ^ 2)
                     posX = shearB / (p1 + p2) + a1 / 2
                     momentC = shearB * posX - (p1 + p2) * (3 * posX ^ 2 - 3 * a1 * posX + a1 ^ 2) / 6 - momentB
-                ElseIf bjn = 4 Then
+                ElseIf 基礎梁状態No = 4 Then
                     momentB = p1 * (span ^ 3 - 2 * a1 ^ 2 * span + a1 ^ 3) / (8 * span)
                     shearA = p1 * (3 * span ^ 3 - 4 * a1 * span ^ 2 + 2 * a1 ^ 2 * span - a1 ^ 3) / (8 * span ^ 2)
                     shearB = p1 * (5 * span ^ 3 - 4 * a1 * span ^ 2 - 2 * a1 ^ 2 * span + a1 ^ 3) / (8 * span ^ 2)
                     posX = shearB / p1 + a1 / 2
                     momentC = shearB * posX - p1 * (3 * posX ^ 2 - 3 * a1 * posX + a1 ^ 2) / 6 - momentB
-                ElseIf bjn = 5 Then
+                ElseIf 基礎梁状態No = 5 Then
                     momentB = 5 * p1 * (span ^ 2) / 64
                     momentC = 11 * Math.Sqrt(11) * p1 * (span ^ 2) / 768 '中央部に、最大曲げモーメント発生。プラス側。
                     shearA = 11 * p1 * span / 64
                     shearB = 21 * p1 * span / 64
                 End If
-            ElseIf bjm = 3 Then
-                If bjn = 1 Then
+            ElseIf 基礎梁支持No = 3 Then
+                If 基礎梁状態No = 1 Then
                     ' The symmetric case gives equal end moments and equal shears. For example,
                     ' p1+p2 = 12 and span 4 gives momentA = momentB = 10 and momentC = 6.
                     momentA = 5 * (p1 + p2) * (span ^ 2) / 96
@@ -318,25 +318,25 @@ Partial Public Class betakiso
                     momentC = (p1 + p2) * (span ^ 2) / 32
                     shearA = (p1 + p2) * span / 4
                     shearB = shearA
-                ElseIf bjn = 2 Then
+                ElseIf 基礎梁状態No = 2 Then
                     momentA = 5 * p1 * (span ^ 2) / 96 + p2 * (span ^ 3 - 2 * a2 ^ 2 * span + a2 ^ 3) / (12 * span)
                     momentB = momentA
                     momentC = p1 * (span ^ 2) / 32 + p2 * (span ^ 3 / 2 - a2 ^ 3) / (12 * span)
                     shearA = p1 * span / 4 + p2 * (span - a2) / 2
                     shearB = shearA
-                ElseIf bjn = 3 Then
+                ElseIf 基礎梁状態No = 3 Then
                     momentA = (p1 + p2) * (span ^ 3 - 2 * a1 ^ 2 * span + a1 ^ 3) / (12 * span)
                     momentB = momentA
                     momentC = (p1 + p2) * (span ^ 3 / 2 - a1 ^ 3) / (12 * span)
                     shearA = (p1 + p2) * (span - a1) / 2
                     shearB = shearA
-                ElseIf bjn = 4 Then
+                ElseIf 基礎梁状態No = 4 Then
                     momentA = p1 * (span ^ 3 - 2 * a1 ^ 2 * span + a1 ^ 3) / (12 * span)
                     momentB = momentA
                     momentC = p1 * (span ^ 3 / 2 - a1 ^ 3) / (12 * span)
                     shearA = p1 * (span - a1) / 2
                     shearB = shearA
-                ElseIf bjn = 5 Then
+                ElseIf 基礎梁状態No = 5 Then
                     momentA = 5 * p1 * (span ^ 2) / 96
                     momentB = momentA
                     momentC = p1 * (span ^ 2) / 32
@@ -394,7 +394,7 @@ Partial Public Class betakiso
         ' 60 gives 53 and 46.375 before formatting.
         Text基礎梁dd.Text = Val(Label基礎梁D.Text) - 7
         Label基礎梁j.Text = Format((Val(Text基礎梁dd.Text) * 0.875), ma.ml.җ)
-        tap()
+        Clear基礎梁主筋Results()
         MessageBox.Show(ma.ml.Υº, ma.ml.ғ, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
     End Sub
 End Class

@@ -13,7 +13,7 @@ Partial Public Class betakiso
             Label基礎梁j.Text = Format(Val(Text基礎梁dd.Text) * 0.875, ma.ml.җ)
         End If
 
-        tap()
+        Clear基礎梁主筋Results()
 
     End Sub
 
@@ -27,7 +27,7 @@ Partial Public Class betakiso
             Label基礎梁j.Text = Format(Val(Text基礎梁dd.Text) * 0.875, ma.ml.җ)
         End If
 
-        tap()
+        Clear基礎梁主筋Results()
 
     End Sub
 
@@ -42,7 +42,7 @@ Partial Public Class betakiso
             Label基礎梁j.Text = ""
         End If
 
-        tap()
+        Clear基礎梁主筋Results()
 
     End Sub
 

@@ -2,133 +2,133 @@ Partial Public Class betakiso
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Saves every entry and result of the current beam into row bjl of Beta基礎梁, using a fixed
+    ''' Saves every entry and result of the current beam into row 基礎梁Row of Beta基礎梁, using a fixed
     ''' column per field, and marks the data as registered.
     ''' </summary>
     Private Sub tal()
         'ｸﾞﾘｯﾄﾞ保存処理
         ma.mh.ベタ基礎登録Chk = True
-        ' Only indices 0 to 9 have a radio button. Any other bjl updates no label but still writes
+        ' Only indices 0 to 9 have a radio button. Any other 基礎梁Row updates no label but still writes
         ' the row.
-        If bjl = 0 Then
+        If 基礎梁Row = 0 Then
             Me.Radio基礎梁符号1.Text = Me.Text基礎梁符号.Text
-        ElseIf bjl = 1 Then
+        ElseIf 基礎梁Row = 1 Then
             Me.Radio基礎梁符号2.Text = Me.Text基礎梁符号.Text
-        ElseIf bjl = 2 Then
+        ElseIf 基礎梁Row = 2 Then
             Me.Radio基礎梁符号3.Text = Me.Text基礎梁符号.Text
-        ElseIf bjl = 3 Then
+        ElseIf 基礎梁Row = 3 Then
             Me.Radio基礎梁符号4.Text = Me.Text基礎梁符号.Text
-        ElseIf bjl = 4 Then
+        ElseIf 基礎梁Row = 4 Then
             Me.Radio基礎梁符号5.Text = Me.Text基礎梁符号.Text
-        ElseIf bjl = 5 Then
+        ElseIf 基礎梁Row = 5 Then
             Me.Radio基礎梁符号6.Text = Me.Text基礎梁符号.Text
-        ElseIf bjl = 6 Then
+        ElseIf 基礎梁Row = 6 Then
             Me.Radio基礎梁符号7.Text = Me.Text基礎梁符号.Text
-        ElseIf bjl = 7 Then
+        ElseIf 基礎梁Row = 7 Then
             Me.Radio基礎梁符号8.Text = Me.Text基礎梁符号.Text
-        ElseIf bjl = 8 Then
+        ElseIf 基礎梁Row = 8 Then
             Me.Radio基礎梁符号9.Text = Me.Text基礎梁符号.Text
-        ElseIf bjl = 9 Then
+        ElseIf 基礎梁Row = 9 Then
             Me.Radio基礎梁符号10.Text = Me.Text基礎梁符号.Text
         End If
-        ma.mh.Beta基礎梁(bjl, 0) = Me.Text基礎梁符号.Text
-        ma.mh.Beta基礎梁(bjl, 1) = Me.Text基礎梁巾.Text
-        ma.mh.Beta基礎梁(bjl, 2) = Me.Text基礎梁高.Text
-        ma.mh.Beta基礎梁(bjl, 3) = bjm
-        ma.mh.Beta基礎梁(bjl, 4) = bjn
-        ma.mh.Beta基礎梁(bjl, 5) = Me.Text基礎梁寸法.Text
-        ma.mh.Beta基礎梁(bjl, 6) = Me.Text基礎梁寸法L3.Text
-        ma.mh.Beta基礎梁(bjl, 7) = Me.Text基礎梁荷重w1.Text
-        ma.mh.Beta基礎梁(bjl, 8) = Me.Text基礎梁荷重w2.Text
-        ma.mh.Beta基礎梁(bjl, 9) = Me.Text基礎梁寸法a1.Text
-        ma.mh.Beta基礎梁(bjl, 10) = Me.Text基礎梁寸法a2.Text
-        ma.mh.Beta基礎梁(bjl, 11) = Me.Text基礎梁寸法a3.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 0) = Me.Text基礎梁符号.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 1) = Me.Text基礎梁巾.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 2) = Me.Text基礎梁高.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 3) = 基礎梁支持No
+        ma.mh.Beta基礎梁(基礎梁Row, 4) = 基礎梁状態No
+        ma.mh.Beta基礎梁(基礎梁Row, 5) = Me.Text基礎梁寸法.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 6) = Me.Text基礎梁寸法L3.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 7) = Me.Text基礎梁荷重w1.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 8) = Me.Text基礎梁荷重w2.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 9) = Me.Text基礎梁寸法a1.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 10) = Me.Text基礎梁寸法a2.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 11) = Me.Text基礎梁寸法a3.Text
         ' Columns 12, 13, 63 and 80 hold Booleans rather than text.
-        ma.mh.Beta基礎梁(bjl, 12) = Me.Check基礎梁短期計算.Checked
-        ma.mh.Beta基礎梁(bjl, 13) = Me.Radio基礎梁短期計算1.Checked
-        ma.mh.Beta基礎梁(bjl, 14) = Me.Text基礎梁短期計算Wh.Text
-        ma.mh.Beta基礎梁(bjl, 15) = Me.Text基礎梁A端.Text
-        ma.mh.Beta基礎梁(bjl, 16) = Me.Text基礎梁B端.Text
-        ma.mh.Beta基礎梁(bjl, 17) = Me.Label基礎梁MLa.Text
-        ma.mh.Beta基礎梁(bjl, 18) = Me.Label基礎梁MLc.Text
-        ma.mh.Beta基礎梁(bjl, 19) = Me.Label基礎梁MLb.Text
-        ma.mh.Beta基礎梁(bjl, 20) = Me.Text基礎梁Mha.Text
-        ma.mh.Beta基礎梁(bjl, 21) = Me.Text基礎梁Mhc.Text
-        ma.mh.Beta基礎梁(bjl, 22) = Me.Text基礎梁Mhb.Text
-        ma.mh.Beta基礎梁(bjl, 23) = Me.Label基礎梁MSa.Text
-        ma.mh.Beta基礎梁(bjl, 24) = Me.Label基礎梁MSc.Text
-        ma.mh.Beta基礎梁(bjl, 25) = Me.Label基礎梁MSb.Text
-        ma.mh.Beta基礎梁(bjl, 26) = Me.Label基礎梁QLa.Text
-        ma.mh.Beta基礎梁(bjl, 27) = Me.Label基礎梁QLb.Text
-        ma.mh.Beta基礎梁(bjl, 28) = Me.Text基礎梁Qha.Text
-        ma.mh.Beta基礎梁(bjl, 29) = Me.Text基礎梁Qhb.Text
-        ma.mh.Beta基礎梁(bjl, 30) = Me.Label基礎梁QSa.Text
-        ma.mh.Beta基礎梁(bjl, 31) = Me.Label基礎梁QSb.Text
-        ma.mh.Beta基礎梁(bjl, 32) = Me.Combo基礎梁Fc.Text
-        ma.mh.Beta基礎梁(bjl, 33) = Me.Combo基礎梁主筋強度.Text
-        ma.mh.Beta基礎梁(bjl, 34) = Me.Combo基礎梁STP筋強度.Text
-        ma.mh.Beta基礎梁(bjl, 35) = Me.Combo基礎梁主筋.Text
-        ma.mh.Beta基礎梁(bjl, 36) = Me.Text基礎梁dd.Text
-        ma.mh.Beta基礎梁(bjl, 37) = Me.Label基礎梁j.Text
-        ma.mh.Beta基礎梁(bjl, 38) = Me.Label基礎梁主筋ata.Text
-        ma.mh.Beta基礎梁(bjl, 39) = Me.Label基礎梁主筋atc.Text
-        ma.mh.Beta基礎梁(bjl, 40) = Me.Label基礎梁主筋atb.Text
-        ma.mh.Beta基礎梁(bjl, 41) = Me.Label基礎梁主筋計算a.Text
-        ma.mh.Beta基礎梁(bjl, 42) = Me.Label基礎梁主筋計算c.Text
-        ma.mh.Beta基礎梁(bjl, 43) = Me.Label基礎梁主筋計算b.Text
-        ma.mh.Beta基礎梁(bjl, 44) = Me.Text基礎梁主筋設計a.Text
-        ma.mh.Beta基礎梁(bjl, 45) = Me.Text基礎梁主筋設計c.Text
-        ma.mh.Beta基礎梁(bjl, 46) = Me.Text基礎梁主筋設計b.Text
-        ma.mh.Beta基礎梁(bjl, 47) = Me.Label基礎梁周長設計a.Text
-        ma.mh.Beta基礎梁(bjl, 48) = Me.Label基礎梁周長設計b.Text
-        ma.mh.Beta基礎梁(bjl, 49) = Me.Label基礎梁周長a.Text
-        ma.mh.Beta基礎梁(bjl, 50) = Me.Label基礎梁周長b.Text
-        ma.mh.Beta基礎梁(bjl, 51) = Me.Label基礎梁周長判定a.Text
-        ma.mh.Beta基礎梁(bjl, 52) = Me.Label基礎梁周長判定b.Text
-        ma.mh.Beta基礎梁(bjl, 53) = Me.Label基礎梁せん断a.Text
-        ma.mh.Beta基礎梁(bjl, 54) = Me.Label基礎梁せん断b.Text
-        ma.mh.Beta基礎梁(bjl, 55) = Me.Label基礎梁せん断判a.Text
-        ma.mh.Beta基礎梁(bjl, 56) = Me.Label基礎梁せん断判b.Text
-        ma.mh.Beta基礎梁(bjl, 57) = Me.Label基礎梁せん断Pw.Text
-        ma.mh.Beta基礎梁(bjl, 58) = Me.Combo基礎梁STP.Text
-        ma.mh.Beta基礎梁(bjl, 59) = Me.Label基礎梁あばら筋計算.Text
-        ma.mh.Beta基礎梁(bjl, 60) = Me.Text基礎梁あばら筋設計.Text
-        ma.mh.Beta基礎梁(bjl, 61) = Me.Label長期短期.Text
-        ma.mh.Beta基礎梁(bjl, 62) = Me.Text基礎梁荷重w3.Text
-        ma.mh.Beta基礎梁(bjl, 63) = Me.Check基礎梁同荷重.Checked
-        ma.mh.Beta基礎梁(bjl, 64) = Me.Label基礎梁長せん断a.Text
-        ma.mh.Beta基礎梁(bjl, 65) = Me.Label基礎梁長せん断b.Text
-        ma.mh.Beta基礎梁(bjl, 66) = Me.Label基礎梁短せん断a.Text
-        ma.mh.Beta基礎梁(bjl, 67) = Me.Label基礎梁短せん断b.Text
-        ma.mh.Beta基礎梁(bjl, 68) = Me.Text基礎梁屋根荷重.Text
-        ma.mh.Beta基礎梁(bjl, 69) = Me.Text基礎梁屋根負担巾.Text
-        ma.mh.Beta基礎梁(bjl, 70) = Me.Text基礎梁壁荷重1.Text
-        ma.mh.Beta基礎梁(bjl, 71) = Me.Text基礎梁壁高1.Text
-        ma.mh.Beta基礎梁(bjl, 72) = Me.Text基礎梁床荷重1.Text
-        ma.mh.Beta基礎梁(bjl, 73) = Me.Text基礎梁床負担巾1.Text
-        ma.mh.Beta基礎梁(bjl, 74) = Me.Label基礎梁検討荷重1.Text
-        ma.mh.Beta基礎梁(bjl, 75) = Me.Text基礎梁壁荷重2.Text
-        ma.mh.Beta基礎梁(bjl, 76) = Me.Text基礎梁壁高2.Text
-        ma.mh.Beta基礎梁(bjl, 77) = Me.Text基礎梁床荷重2.Text
-        ma.mh.Beta基礎梁(bjl, 78) = Me.Text基礎梁床負担巾2.Text
-        ma.mh.Beta基礎梁(bjl, 79) = Me.Label基礎梁検討荷重2.Text
-        ma.mh.Beta基礎梁(bjl, 80) = Me.Radio基礎梁あばら筋2.Checked
+        ma.mh.Beta基礎梁(基礎梁Row, 12) = Me.Check基礎梁短期計算.Checked
+        ma.mh.Beta基礎梁(基礎梁Row, 13) = Me.Radio基礎梁短期計算1.Checked
+        ma.mh.Beta基礎梁(基礎梁Row, 14) = Me.Text基礎梁短期計算Wh.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 15) = Me.Text基礎梁A端.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 16) = Me.Text基礎梁B端.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 17) = Me.Label基礎梁MLa.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 18) = Me.Label基礎梁MLc.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 19) = Me.Label基礎梁MLb.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 20) = Me.Text基礎梁Mha.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 21) = Me.Text基礎梁Mhc.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 22) = Me.Text基礎梁Mhb.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 23) = Me.Label基礎梁MSa.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 24) = Me.Label基礎梁MSc.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 25) = Me.Label基礎梁MSb.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 26) = Me.Label基礎梁QLa.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 27) = Me.Label基礎梁QLb.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 28) = Me.Text基礎梁Qha.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 29) = Me.Text基礎梁Qhb.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 30) = Me.Label基礎梁QSa.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 31) = Me.Label基礎梁QSb.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 32) = Me.Combo基礎梁Fc.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 33) = Me.Combo基礎梁主筋強度.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 34) = Me.Combo基礎梁STP筋強度.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 35) = Me.Combo基礎梁主筋.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 36) = Me.Text基礎梁dd.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 37) = Me.Label基礎梁j.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 38) = Me.Label基礎梁主筋ata.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 39) = Me.Label基礎梁主筋atc.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 40) = Me.Label基礎梁主筋atb.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 41) = Me.Label基礎梁主筋計算a.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 42) = Me.Label基礎梁主筋計算c.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 43) = Me.Label基礎梁主筋計算b.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 44) = Me.Text基礎梁主筋設計a.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 45) = Me.Text基礎梁主筋設計c.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 46) = Me.Text基礎梁主筋設計b.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 47) = Me.Label基礎梁周長設計a.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 48) = Me.Label基礎梁周長設計b.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 49) = Me.Label基礎梁周長a.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 50) = Me.Label基礎梁周長b.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 51) = Me.Label基礎梁周長判定a.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 52) = Me.Label基礎梁周長判定b.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 53) = Me.Label基礎梁せん断a.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 54) = Me.Label基礎梁せん断b.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 55) = Me.Label基礎梁せん断判a.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 56) = Me.Label基礎梁せん断判b.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 57) = Me.Label基礎梁せん断Pw.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 58) = Me.Combo基礎梁STP.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 59) = Me.Label基礎梁あばら筋計算.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 60) = Me.Text基礎梁あばら筋設計.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 61) = Me.Label長期短期.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 62) = Me.Text基礎梁荷重w3.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 63) = Me.Check基礎梁同荷重.Checked
+        ma.mh.Beta基礎梁(基礎梁Row, 64) = Me.Label基礎梁長せん断a.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 65) = Me.Label基礎梁長せん断b.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 66) = Me.Label基礎梁短せん断a.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 67) = Me.Label基礎梁短せん断b.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 68) = Me.Text基礎梁屋根荷重.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 69) = Me.Text基礎梁屋根負担巾.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 70) = Me.Text基礎梁壁荷重1.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 71) = Me.Text基礎梁壁高1.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 72) = Me.Text基礎梁床荷重1.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 73) = Me.Text基礎梁床負担巾1.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 74) = Me.Label基礎梁検討荷重1.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 75) = Me.Text基礎梁壁荷重2.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 76) = Me.Text基礎梁壁高2.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 77) = Me.Text基礎梁床荷重2.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 78) = Me.Text基礎梁床負担巾2.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 79) = Me.Label基礎梁検討荷重2.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 80) = Me.Radio基礎梁あばら筋2.Checked
         ' Column 81 is written only when one of the three copy options is checked, or when state A
         ' is not checked. If state A is checked with none of the options, the row keeps its
         ' previous column 81 value.
         If Me.Radio基礎梁状態A.Checked Then
             If Me.Radio基礎外壁複写.Checked Then
-                ma.mh.Beta基礎梁(bjl, 81) = ma.ml.Γ()
+                ma.mh.Beta基礎梁(基礎梁Row, 81) = ma.ml.Γ()
             ElseIf Me.Radio基礎内壁複写.Checked Then
-                ma.mh.Beta基礎梁(bjl, 81) = ma.ml.Α()
+                ma.mh.Beta基礎梁(基礎梁Row, 81) = ma.ml.Α()
             ElseIf Me.Radio基礎直接入力.Checked Then
-                ma.mh.Beta基礎梁(bjl, 81) = ma.ml.Λ()
+                ma.mh.Beta基礎梁(基礎梁Row, 81) = ma.ml.Λ()
             End If
         Else
-            ma.mh.Beta基礎梁(bjl, 81) = ma.ml.kfb()
+            ma.mh.Beta基礎梁(基礎梁Row, 81) = ma.ml.kfb()
         End If
-        ma.mh.Beta基礎梁(bjl, 82) = Me.Comboあばら筋フック.Text
-        ma.mh.Beta基礎梁(bjl, 83) = Me.Labelフック有無.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 82) = Me.Comboあばら筋フック.Text
+        ma.mh.Beta基礎梁(基礎梁Row, 83) = Me.Labelフック有無.Text
 
         ' ベタ基礎登録Chk was set True above, so every save leaves these six flags True.
         ma.mh.stuvwxy = ma.mh.ベタ基礎登録Chk
@@ -187,27 +187,27 @@ Partial Public Class betakiso
         Else
             ' The saved column 14 is compared here, not the text box. A zero or empty saved Wh
             ' skips the confirmation and goes straight to clearing and copying.
-            If Val(ma.mh.Beta基礎梁(bjl, 14)) = 0 Then
-            ElseIf Val(ma.mh.Beta水平荷重(63)) = Val(ma.mh.Beta基礎梁(bjl, 14)) OrElse MessageBox.Show(ma.ml.ΤҜ(), ma.ml.ª(), MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.OK Then
+            If Val(ma.mh.Beta基礎梁(基礎梁Row, 14)) = 0 Then
+            ElseIf Val(ma.mh.Beta水平荷重(63)) = Val(ma.mh.Beta基礎梁(基礎梁Row, 14)) OrElse MessageBox.Show(ma.ml.ΤҜ(), ma.ml.ª(), MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.OK Then
                 ' On this path the existing results are kept. Wh is filled in only when the box
-                ' reads zero or blank, and the handler returns before tao can clear anything.
+                ' reads zero or blank, and the handler returns before Clear基礎梁AllResults can clear anything.
                 MessageBox.Show(ma.ml.Τҝ(), ma.ml.ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                 If Val(Me.Text基礎梁短期計算Wh.Text) = 0 Then
                     Me.Text基礎梁短期計算Wh.Text = Format(Val(ma.mh.Beta水平荷重(63)), ma.ml.kfa())
                 End If
                 Exit Sub
             End If
-            ' When big is True the copied load replaces Wh but the old results stay on screen.
+            ' When 基礎梁Filling is True the copied load replaces Wh but the old results stay on screen.
             ' Example: a load of 12.5 against a saved Wh of 10 asks first, then clears the results
             ' and writes 12.5 formatted with kfa().
-            If big = False Then tao()
+            If 基礎梁Filling = False Then Clear基礎梁AllResults()
             Me.Text基礎梁短期計算Wh.Text = Format(Val(ma.mh.Beta水平荷重(63)), ma.ml.kfa())
         End If
     End Sub
     ''' <summary>
     ''' Clears both wind pressure result sets and the adopted horizontal load.
     ''' </summary>
-    Private Sub tam()
+    Private Sub Clear風圧Results()
         Me.Label風圧軒張Pw.Text = ""
         Me.Label風圧軒張M.Text = ""
         Me.Label風圧2F張Pw.Text = ""
@@ -241,9 +241,9 @@ Partial Public Class betakiso
     End Sub
     ''' <summary>
     ''' Clears all results of the beam, including the manually entered Mh and Qh values and dd. This
-    ''' is the widest of the three clears; tap and tar each clear a subset of it.
+    ''' is the widest of the three clears; Clear基礎梁主筋Results and Clear基礎梁せん断Results each clear a subset of it.
     ''' </summary>
-    Private Sub tao()
+    Private Sub Clear基礎梁AllResults()
         Me.Label基礎梁MLa.Text = ""
         Me.Label基礎梁MLc.Text = ""
         Me.Label基礎梁MLb.Text = ""
@@ -294,10 +294,10 @@ Partial Public Class betakiso
         Me.Label基礎梁短せん断b.Text = ""
     End Sub
     ''' <summary>
-    ''' Clears from the main bar results onward, which is everything tar clears plus the main bar
+    ''' Clears from the main bar results onward, which is everything Clear基礎梁せん断Results clears plus the main bar
     ''' fields.
     ''' </summary>
-    Private Sub tap()
+    Private Sub Clear基礎梁主筋Results()
         Me.Label基礎梁主筋ata.Text = ""
         Me.Label基礎梁主筋atc.Text = ""
         Me.Label基礎梁主筋atb.Text = ""
@@ -337,7 +337,7 @@ Partial Public Class betakiso
     ''' Clears only the bond perimeter, shear and stirrup results, and resets the hook combo to its
     ''' default.
     ''' </summary>
-    Private Sub tar()
+    Private Sub Clear基礎梁せん断Results()
         Me.Label基礎梁周長設計a.Text = ""
         Me.Label基礎梁周長設計b.Text = ""
         Me.Label基礎梁周長a.Text = ""
@@ -363,32 +363,32 @@ Partial Public Class betakiso
         If MessageBox.Show(ma.ml.ΣΙ(), ma.ml.kfm(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
             ma.mh.ベタ基礎登録Chk = True
 
-            If bjl = 0 Then
+            If 基礎梁Row = 0 Then
                 Me.Radio基礎梁符号1.Text = ""
-            ElseIf bjl = 1 Then
+            ElseIf 基礎梁Row = 1 Then
                 Me.Radio基礎梁符号2.Text = ""
-            ElseIf bjl = 2 Then
+            ElseIf 基礎梁Row = 2 Then
                 Me.Radio基礎梁符号3.Text = ""
-            ElseIf bjl = 3 Then
+            ElseIf 基礎梁Row = 3 Then
                 Me.Radio基礎梁符号4.Text = ""
-            ElseIf bjl = 4 Then
+            ElseIf 基礎梁Row = 4 Then
                 Me.Radio基礎梁符号5.Text = ""
-            ElseIf bjl = 5 Then
+            ElseIf 基礎梁Row = 5 Then
                 Me.Radio基礎梁符号6.Text = ""
-            ElseIf bjl = 6 Then
+            ElseIf 基礎梁Row = 6 Then
                 Me.Radio基礎梁符号7.Text = ""
-            ElseIf bjl = 7 Then
+            ElseIf 基礎梁Row = 7 Then
                 Me.Radio基礎梁符号8.Text = ""
-            ElseIf bjl = 8 Then
+            ElseIf 基礎梁Row = 8 Then
                 Me.Radio基礎梁符号9.Text = ""
-            ElseIf bjl = 9 Then
+            ElseIf 基礎梁Row = 9 Then
                 Me.Radio基礎梁符号10.Text = ""
             End If
 
             ' This clears columns 0 to 89, which is wider than the 0 to 83 range tal writes. The
             ' Boolean columns 12, 13, 63 and 80 become empty strings.
             For Kn = 0 To 89
-                ma.mh.Beta基礎梁(bjl, Kn) = ""
+                ma.mh.Beta基礎梁(基礎梁Row, Kn) = ""
             Next Kn
 
 

@@ -4,9 +4,9 @@ Imports ma.ml
 Partial Public Class betakiso
     Inherits System.Windows.Forms.Form
 
-    Private bjd As mj
+    Private TabVisibility As mj
 
-    Private bje As Integer
+    Private ActiveTabKind As Integer
     ''' <summary>
     ''' Sets up the form once, when it loads.
     ''' </summary>
@@ -17,14 +17,14 @@ Partial Public Class betakiso
         Me.Height = 680
         ベタ基礎FormChk = True
         ToolTip1.ShowAlways = True                 'ToolTipを表示
-        bjd = New mj(TabControl1)
+        TabVisibility = New mj(TabControl1)
         TabControl1.Top = 29
         TabControl1.Width = 850
         TabControl1.Height = 600
         ' Centred against the provisional 900 width, not the final one set below: Int((900 - 850)
         ' / 2 - 7) = 18.
         TabControl1.Left = Int((Me.Width - TabControl1.Width) / 2 - 7)
-        bje = 4
+        ActiveTabKind = 4
         並替ToolStripMenuItem.Enabled = False
         複写ToolStripMenuItem.Enabled = False
         ' A normal main window lends its bounds. Otherwise the saved KankyoSettei bounds become
@@ -234,15 +234,15 @@ Partial Public Class betakiso
         Else
             Me.Text = ml.ΥЫ() & FileName
         End If
-        ' bih stays True while saved values are put back on screen, and is cleared once restoring
+        ' 水平荷重Filling stays True while saved values are put back on screen, and is cleared once restoring
         ' ends.
-        bih = True       'エラー防止の対策
+        水平荷重Filling = True       'エラー防止の対策
         ' Val of an empty slot is 0, so slot 63 unset or cleared means nothing was saved, and the
         ' initial screen is shown.
         If Val(Beta水平荷重(63)) = 0 Then
-            Call taf()
+            Call Set水平荷重Defaults()
         Else
-            Call tad()
+            Call Load水平荷重Fields()
             ' Kaidate 1 checks slots 56 and 58 against the main screen's PeR and Pe2 labels, and
             ' Kaidate 0 checks slot 56 only. Any other Kaidate skips the check. A match jumps to
             ' L1 with no prompt.
@@ -303,7 +303,7 @@ L1:
                 End If
             End If
         End If
-        bih = False    '初期画面表示以降の画面操作の時点に「基礎_Load」から抜ける
+        水平荷重Filling = False    '初期画面表示以降の画面操作の時点に「基礎_Load」から抜ける
         ' Kaidate 0 always hides the second weight fields. Kaidate 1 hides them only when both
         ' floor-area boxes on the main screen hold the same text.
         If Kaidate = 0 Then

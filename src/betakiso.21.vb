@@ -4,15 +4,15 @@ Partial Public Class betakiso
     ''' <summary>
     ''' This is True while Check並替 is checked and reorder mode is on.
     ''' </summary>
-    Private bjo As Boolean
+    Private 並替ModeOn As Boolean
     ''' <summary>
     ''' This is True between the first and second double-click, while an entry is out of the list
     ''' and its text is on the clipboard.
     ''' </summary>
-    Private bjp As Boolean
+    Private 並替ItemPicked As Boolean
 
     ''' <summary>
-    ''' This turns reorder mode on or off. In both cases bjp is cleared, so a pending double-click
+    ''' This turns reorder mode on or off. In both cases 並替ItemPicked is cleared, so a pending double-click
     ''' sequence starts over.
     ''' </summary>
     Private Sub Check並替_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check並替.CheckedChanged
@@ -27,8 +27,8 @@ Partial Public Class betakiso
             Button並替登録.Enabled = True
             Button並替上移動.Enabled = True
             Button並替下移動.Enabled = True
-            bjo = True
-            bjp = False
+            並替ModeOn = True
+            並替ItemPicked = False
 
         Else
             Panel並替.Height = 210
@@ -38,8 +38,8 @@ Partial Public Class betakiso
             Button並替登録.Enabled = False
             Button並替上移動.Enabled = False
             Button並替下移動.Enabled = False
-            bjo = False
-            bjp = False
+            並替ModeOn = False
+            並替ItemPicked = False
 
         End If
     End Sub
@@ -110,9 +110,9 @@ Partial Public Class betakiso
         Dim col3 As Integer
         Dim col5 As Integer
 
-        ' When bhw is False, a new order for the whole list is stored. When it is True, the
+        ' When 並替CopyMode is False, a new order for the whole list is stored. When it is True, the
         ' selected row is copied onto one target row.
-        If bhw = False Then
+        If 並替CopyMode = False Then
 
             ' Both buttons share this handler. They are told apart by the value of the sender
             ' property named by ma.ml.kff: 10 stores and 11 cancels. Any Exit Sub below skips the
@@ -125,7 +125,7 @@ Partial Public Class betakiso
                         Exit Sub
                     End If
 
-                    If (CType(bje, Integer) = 2) Or (CType(bje, Integer) = 3) Or (CType(bje, Integer) = 5) Then
+                    If (CType(ActiveTabKind, Integer) = 2) Or (CType(ActiveTabKind, Integer) = 3) Or (CType(ActiveTabKind, Integer) = 5) Then
 
                         ' Every entry of the list is checked; it holds fewer entries than the
                         ' array has rows.
@@ -160,8 +160,8 @@ zz:
                         ' Both flags are set only after the user answers Yes, before any row
                         ' changes.
                         ma.mh.ベタ基礎登録Chk = True
-                        bim = True
-                        If CType(bje, Integer) = 1 Then
+                        SkipNextSavePrompt = True
+                        If CType(ActiveTabKind, Integer) = 1 Then
 
                             ' Every listed row is saved to the buffer and blanked in the shared
                             ' array first. This way rows can be refilled from any former listed row
@@ -171,8 +171,8 @@ zz:
 
                                 For copyCol1 = 0 To 29
 
-                                    bia(CType(idx, Integer), CType(copyCol1, Integer)) = ""
-                                    bia(CType(idx, Integer), CType(copyCol1, Integer)) = ma.mh.Beta接地圧(CType(idx, Integer), CType(copyCol1, Integer))
+                                    Print接地圧List(CType(idx, Integer), CType(copyCol1, Integer)) = ""
+                                    Print接地圧List(CType(idx, Integer), CType(copyCol1, Integer)) = ma.mh.Beta接地圧(CType(idx, Integer), CType(copyCol1, Integer))
                                     ma.mh.Beta接地圧(CType(idx, Integer), CType(copyCol1, Integer)) = ""
 
                                 Next copyCol1
@@ -188,7 +188,7 @@ zz:
 
                                 For moveCol1 = 0 To 29
 
-                                    ma.mh.Beta接地圧(CType(idx, Integer), CType(moveCol1, Integer)) = bia(CType(srcIdx - 1, Integer), CType(moveCol1, Integer))
+                                    ma.mh.Beta接地圧(CType(idx, Integer), CType(moveCol1, Integer)) = Print接地圧List(CType(srcIdx - 1, Integer), CType(moveCol1, Integer))
 
                                 Next moveCol1
 
@@ -205,13 +205,13 @@ zz:
                             ' reordered row 0, even if button 1 was already checked.
                             Radio接地圧6.Checked = True
                             Radio接地圧1.Checked = True
-                        ElseIf CType(bje, Integer) = 2 Then
+                        ElseIf CType(ActiveTabKind, Integer) = 2 Then
                             For idx = 0 To List並替.Items.Count - 1                          'Betaスラブ
 
                                 For copyCol2 = 0 To 69
 
-                                    bib(CType(idx, Integer), CType(copyCol2, Integer)) = ""
-                                    bib(CType(idx, Integer), CType(copyCol2, Integer)) = ma.mh.Betaスラブ(CType(idx, Integer), CType(copyCol2, Integer))
+                                    PrintスラブList(CType(idx, Integer), CType(copyCol2, Integer)) = ""
+                                    PrintスラブList(CType(idx, Integer), CType(copyCol2, Integer)) = ma.mh.Betaスラブ(CType(idx, Integer), CType(copyCol2, Integer))
                                     ma.mh.Betaスラブ(CType(idx, Integer), CType(copyCol2, Integer)) = ""
 
                                 Next copyCol2
@@ -224,7 +224,7 @@ zz:
 
                                 For moveCol2 = 0 To 69
 
-                                    ma.mh.Betaスラブ(CType(idx, Integer), CType(moveCol2, Integer)) = bib(CType(srcIdx - 1, Integer), CType(moveCol2, Integer))
+                                    ma.mh.Betaスラブ(CType(idx, Integer), CType(moveCol2, Integer)) = PrintスラブList(CType(srcIdx - 1, Integer), CType(moveCol2, Integer))
 
                                 Next moveCol2
 
@@ -244,13 +244,13 @@ zz:
                             ' buttons.
                             Radioスラブ断面10.Checked = True
                             Radioスラブ断面1.Checked = True
-                        ElseIf CType(bje, Integer) = 3 Then
+                        ElseIf CType(ActiveTabKind, Integer) = 3 Then
                             For idx = 0 To List並替.Items.Count - 1                          'Beta基礎梁
 
                                 For copyCol3 = 0 To 89
 
-                                    bic(CType(idx, Integer), CType(copyCol3, Integer)) = ""
-                                    bic(CType(idx, Integer), CType(copyCol3, Integer)) = ma.mh.Beta基礎梁(CType(idx, Integer), CType(copyCol3, Integer))
+                                    Print基礎梁List(CType(idx, Integer), CType(copyCol3, Integer)) = ""
+                                    Print基礎梁List(CType(idx, Integer), CType(copyCol3, Integer)) = ma.mh.Beta基礎梁(CType(idx, Integer), CType(copyCol3, Integer))
                                     ma.mh.Beta基礎梁(CType(idx, Integer), CType(copyCol3, Integer)) = ""
 
                                 Next copyCol3
@@ -263,7 +263,7 @@ zz:
 
                                 For moveCol3 = 0 To 89
 
-                                    ma.mh.Beta基礎梁(CType(idx, Integer), CType(moveCol3, Integer)) = bic(CType(srcIdx - 1, Integer), CType(moveCol3, Integer))
+                                    ma.mh.Beta基礎梁(CType(idx, Integer), CType(moveCol3, Integer)) = Print基礎梁List(CType(srcIdx - 1, Integer), CType(moveCol3, Integer))
 
                                 Next moveCol3
 
@@ -285,12 +285,12 @@ zz:
                             Radio基礎梁符号10.Checked = True
                             Radio基礎梁符号1.Checked = True
 
-                        ElseIf CType(bje, Integer) = 5 Then
+                        ElseIf CType(ActiveTabKind, Integer) = 5 Then
 
                             For idx = 0 To List並替.Items.Count - 1                             'Beta人通口
                                 For copyCol5 = 0 To 69
-                                    bid(CType(idx, Integer), CType(copyCol5, Integer)) = ""
-                                    bid(CType(idx, Integer), CType(copyCol5, Integer)) = ma.mh.Beta人通口(CType(idx, Integer), CType(copyCol5, Integer))
+                                    Print人通口List(CType(idx, Integer), CType(copyCol5, Integer)) = ""
+                                    Print人通口List(CType(idx, Integer), CType(copyCol5, Integer)) = ma.mh.Beta人通口(CType(idx, Integer), CType(copyCol5, Integer))
                                     ma.mh.Beta人通口(CType(idx, Integer), CType(copyCol5, Integer)) = ""
                                 Next copyCol5
 
@@ -300,7 +300,7 @@ zz:
 
                                 srcIdx = Val(Microsoft.VisualBasic.Trim(Microsoft.VisualBasic.Left(List並替.Items.Item(CType(idx, Integer)).ToString, 2)))
                                 For moveCol5 = 0 To 69
-                                    ma.mh.Beta人通口(CType(idx, Integer), CType(moveCol5, Integer)) = bid(CType(srcIdx - 1, Integer), CType(moveCol5, Integer))
+                                    ma.mh.Beta人通口(CType(idx, Integer), CType(moveCol5, Integer)) = Print人通口List(CType(srcIdx - 1, Integer), CType(moveCol5, Integer))
 
                                 Next moveCol5
 
@@ -350,25 +350,25 @@ zz:
 
                     ' A source row equal to the target row is refused, because the copy would
                     ' change nothing.
-                    If CType(bje, Integer) = 1 Then
+                    If CType(ActiveTabKind, Integer) = 1 Then
 
-                        If List並替.SelectedIndex = bjf Then
+                        If List並替.SelectedIndex = 接地圧Row Then
                             MessageBox.Show(ma.ml.Τю, ma.ml.ғ, MessageBoxButtons.OK, MessageBoxIcon.Information, _
                                      MessageBoxDefaultButton.Button1)
                             Exit Sub
                         End If
 
-                    ElseIf CType(bje, Integer) = 2 Then
+                    ElseIf CType(ActiveTabKind, Integer) = 2 Then
 
-                        If List並替.SelectedIndex = bjg Then
+                        If List並替.SelectedIndex = スラブRow Then
                             MessageBox.Show(ma.ml.Τю, ma.ml.ғ, MessageBoxButtons.OK, MessageBoxIcon.Information, _
                                      MessageBoxDefaultButton.Button1)
                             Exit Sub
                         End If
 
-                    ElseIf CType(bje, Integer) = 3 Then
+                    ElseIf CType(ActiveTabKind, Integer) = 3 Then
 
-                        If List並替.SelectedIndex = bjl Then
+                        If List並替.SelectedIndex = 基礎梁Row Then
                             MessageBox.Show(ma.ml.Τю, ma.ml.ғ, MessageBoxButtons.OK, MessageBoxIcon.Information, _
                                      MessageBoxDefaultButton.Button1)
                             Exit Sub
@@ -384,10 +384,10 @@ zz:
                         ma.mh.ベタ基礎登録Chk = True
 
 
-                        bim = True
+                        SkipNextSavePrompt = True
 
 
-                        If CType(bje, Integer) = 1 Then
+                        If CType(ActiveTabKind, Integer) = 1 Then
 
                             ' The list position is used directly as the row index, so in this mode
                             ' the list must be in row order.
@@ -397,212 +397,212 @@ zz:
 
                                 ' Only the target row changes. The source row and all other rows
                                 ' stay as they were.
-                                ma.mh.Beta接地圧(CType(bjf, Integer), CType(col1, Integer)) = ma.mh.Beta接地圧(CType(srcIdx, Integer), CType(col1, Integer))
+                                ma.mh.Beta接地圧(CType(接地圧Row, Integer), CType(col1, Integer)) = ma.mh.Beta接地圧(CType(srcIdx, Integer), CType(col1, Integer))
 
                             Next col1
 
                             ' Unchecking and then rechecking the target button forces its
                             ' CheckedChanged to fire even if it was already checked, so it reloads
                             ' the copied row. Its text is set after that.
-                            If bjf = 0 Then
+                            If 接地圧Row = 0 Then
                                 Radio接地圧1.Checked = False
                                 Radio接地圧1.Checked = True
                                 Radio接地圧1.Text = ma.mh.Beta接地圧(0, 0)
-                            ElseIf bjf = 1 Then
+                            ElseIf 接地圧Row = 1 Then
                                 Radio接地圧2.Checked = False
                                 Radio接地圧2.Checked = True
                                 Radio接地圧2.Text = ma.mh.Beta接地圧(1, 0)
-                            ElseIf bjf = 2 Then
+                            ElseIf 接地圧Row = 2 Then
                                 Radio接地圧3.Checked = False
                                 Radio接地圧3.Checked = True
                                 Radio接地圧3.Text = ma.mh.Beta接地圧(2, 0)
 
-                            ElseIf bjf = 3 Then
+                            ElseIf 接地圧Row = 3 Then
                                 Radio接地圧4.Checked = False
                                 Radio接地圧4.Checked = True
                                 Radio接地圧4.Text = ma.mh.Beta接地圧(3, 0)
 
-                            ElseIf bjf = 4 Then
+                            ElseIf 接地圧Row = 4 Then
                                 Radio接地圧5.Checked = False
                                 Radio接地圧5.Checked = True
                                 Radio接地圧5.Text = ma.mh.Beta接地圧(4, 0)
 
-                            ElseIf bjf = 5 Then
+                            ElseIf 接地圧Row = 5 Then
                                 Radio接地圧6.Checked = False
                                 Radio接地圧6.Checked = True
                                 Radio接地圧6.Text = ma.mh.Beta接地圧(5, 0)
 
                             End If
-                        ElseIf bje = 2 Then
+                        ElseIf ActiveTabKind = 2 Then
 
                             srcIdx = List並替.SelectedIndex
 
                             For col2 = 0 To 69
 
-                                ma.mh.Betaスラブ(CType(bjg, Integer), CType(col2, Integer)) = ma.mh.Betaスラブ(CType(srcIdx, Integer), CType(col2, Integer))
+                                ma.mh.Betaスラブ(CType(スラブRow, Integer), CType(col2, Integer)) = ma.mh.Betaスラブ(CType(srcIdx, Integer), CType(col2, Integer))
 
                             Next col2
 
                             ' Same forced reload as for the ground pressure buttons.
-                            If bjg = 0 Then
+                            If スラブRow = 0 Then
                                 Radioスラブ断面1.Checked = False
                                 Radioスラブ断面1.Checked = True
                                 Radioスラブ断面1.Text = ma.mh.Betaスラブ(0, 0)
-                            ElseIf bjg = 1 Then
+                            ElseIf スラブRow = 1 Then
                                 Radioスラブ断面2.Checked = False
                                 Radioスラブ断面2.Checked = True
                                 Radioスラブ断面2.Text = ma.mh.Betaスラブ(1, 0)
-                            ElseIf bjg = 2 Then
+                            ElseIf スラブRow = 2 Then
                                 Radioスラブ断面3.Checked = False
                                 Radioスラブ断面3.Checked = True
                                 Radioスラブ断面3.Text = ma.mh.Betaスラブ(2, 0)
 
-                            ElseIf bjg = 3 Then
+                            ElseIf スラブRow = 3 Then
                                 Radioスラブ断面4.Checked = False
                                 Radioスラブ断面4.Checked = True
                                 Radioスラブ断面4.Text = ma.mh.Betaスラブ(3, 0)
 
-                            ElseIf bjg = 4 Then
+                            ElseIf スラブRow = 4 Then
                                 Radioスラブ断面5.Checked = False
                                 Radioスラブ断面5.Checked = True
                                 Radioスラブ断面5.Text = ma.mh.Betaスラブ(4, 0)
 
-                            ElseIf bjg = 5 Then
+                            ElseIf スラブRow = 5 Then
                                 Radioスラブ断面6.Checked = False
                                 Radioスラブ断面6.Checked = True
                                 Radioスラブ断面6.Text = ma.mh.Betaスラブ(5, 0)
 
-                            ElseIf bjg = 6 Then
+                            ElseIf スラブRow = 6 Then
                                 Radioスラブ断面7.Checked = False
                                 Radioスラブ断面7.Checked = True
                                 Radioスラブ断面7.Text = ma.mh.Betaスラブ(6, 0)
 
-                            ElseIf bjg = 7 Then
+                            ElseIf スラブRow = 7 Then
                                 Radioスラブ断面8.Checked = False
                                 Radioスラブ断面8.Checked = True
                                 Radioスラブ断面8.Text = ma.mh.Betaスラブ(7, 0)
 
-                            ElseIf bjg = 8 Then
+                            ElseIf スラブRow = 8 Then
                                 Radioスラブ断面9.Checked = False
                                 Radioスラブ断面9.Checked = True
                                 Radioスラブ断面9.Text = ma.mh.Betaスラブ(8, 0)
-                            ElseIf bjg = 9 Then
+                            ElseIf スラブRow = 9 Then
                                 Radioスラブ断面10.Checked = False
                                 Radioスラブ断面10.Checked = True
                                 Radioスラブ断面10.Text = ma.mh.Betaスラブ(9, 0)
                             End If
-                        ElseIf bje = 3 Then
+                        ElseIf ActiveTabKind = 3 Then
                             srcIdx = List並替.SelectedIndex
 
                             For col3 = 0 To 89
 
-                                ma.mh.Beta基礎梁(CType(bjl, Integer), CType(col3, Integer)) = ma.mh.Beta基礎梁(CType(srcIdx, Integer), CType(col3, Integer))
+                                ma.mh.Beta基礎梁(CType(基礎梁Row, Integer), CType(col3, Integer)) = ma.mh.Beta基礎梁(CType(srcIdx, Integer), CType(col3, Integer))
 
                             Next col3
 
                             ' Same forced reload as for the ground pressure buttons.
-                            If bjl = 0 Then
+                            If 基礎梁Row = 0 Then
                                 Radio基礎梁符号1.Checked = False
                                 Radio基礎梁符号1.Checked = True
                                 Radio基礎梁符号1.Text = ma.mh.Beta基礎梁(0, 0)
-                            ElseIf bjl = 1 Then
+                            ElseIf 基礎梁Row = 1 Then
                                 Radio基礎梁符号2.Checked = False
                                 Radio基礎梁符号2.Checked = True
                                 Radio基礎梁符号2.Text = ma.mh.Beta基礎梁(1, 0)
 
-                            ElseIf bjl = 2 Then
+                            ElseIf 基礎梁Row = 2 Then
                                 Radio基礎梁符号3.Checked = False
                                 Radio基礎梁符号3.Checked = True
                                 Radio基礎梁符号3.Text = ma.mh.Beta基礎梁(2, 0)
 
-                            ElseIf bjl = 3 Then
+                            ElseIf 基礎梁Row = 3 Then
                                 Radio基礎梁符号4.Checked = False
                                 Radio基礎梁符号4.Checked = True
                                 Radio基礎梁符号4.Text = ma.mh.Beta基礎梁(3, 0)
 
-                            ElseIf bjl = 4 Then
+                            ElseIf 基礎梁Row = 4 Then
                                 Radio基礎梁符号5.Checked = False
                                 Radio基礎梁符号5.Checked = True
                                 Radio基礎梁符号5.Text = ma.mh.Beta基礎梁(4, 0)
 
-                            ElseIf bjl = 5 Then
+                            ElseIf 基礎梁Row = 5 Then
                                 Radio基礎梁符号6.Checked = False
                                 Radio基礎梁符号6.Checked = True
                                 Radio基礎梁符号6.Text = ma.mh.Beta基礎梁(5, 0)
 
-                            ElseIf bjl = 6 Then
+                            ElseIf 基礎梁Row = 6 Then
                                 Radio基礎梁符号7.Checked = False
                                 Radio基礎梁符号7.Checked = True
                                 Radio基礎梁符号7.Text = ma.mh.Beta基礎梁(6, 0)
 
-                            ElseIf bjl = 7 Then
+                            ElseIf 基礎梁Row = 7 Then
                                 Radio基礎梁符号8.Checked = False
                                 Radio基礎梁符号8.Checked = True
                                 Radio基礎梁符号8.Text = ma.mh.Beta基礎梁(7, 0)
 
-                            ElseIf bjl = 8 Then
+                            ElseIf 基礎梁Row = 8 Then
                                 Radio基礎梁符号9.Checked = False
                                 Radio基礎梁符号9.Checked = True
                                 Radio基礎梁符号9.Text = ma.mh.Beta基礎梁(8, 0)
-                            ElseIf bjl = 9 Then
+                            ElseIf 基礎梁Row = 9 Then
                                 Radio基礎梁符号10.Checked = False
                                 Radio基礎梁符号10.Checked = True
                                 Radio基礎梁符号10.Text = ma.mh.Beta基礎梁(9, 0)
                             End If
-                        ElseIf bje = 5 Then
+                        ElseIf ActiveTabKind = 5 Then
 
 
                             srcIdx = List並替.SelectedIndex
 
                             For col5 = 0 To 69
-                                ma.mh.Beta人通口(CType(bik, Integer), CType(col5, Integer)) = ma.mh.Beta人通口(CType(srcIdx, Integer), CType(col5, Integer))
+                                ma.mh.Beta人通口(CType(人通口Row, Integer), CType(col5, Integer)) = ma.mh.Beta人通口(CType(srcIdx, Integer), CType(col5, Integer))
                             Next col5
 
                             ' Same forced reload as for the ground pressure buttons.
-                            If bik = 0 Then
+                            If 人通口Row = 0 Then
                                 Radio人通口符号1.Checked = False
                                 Radio人通口符号1.Checked = True
                                 Radio人通口符号1.Text = ma.mh.Beta人通口(0, 0)
-                            ElseIf bik = 1 Then
+                            ElseIf 人通口Row = 1 Then
                                 Radio人通口符号2.Checked = False
                                 Radio人通口符号2.Checked = True
                                 Radio人通口符号2.Text = ma.mh.Beta人通口(1, 0)
 
-                            ElseIf bik = 2 Then
+                            ElseIf 人通口Row = 2 Then
                                 Radio人通口符号3.Checked = False
                                 Radio人通口符号3.Checked = True
                                 Radio人通口符号3.Text = ma.mh.Beta人通口(2, 0)
 
-                            ElseIf bik = 3 Then
+                            ElseIf 人通口Row = 3 Then
                                 Radio人通口符号4.Checked = False
                                 Radio人通口符号4.Checked = True
                                 Radio人通口符号4.Text = ma.mh.Beta人通口(3, 0)
 
-                            ElseIf bik = 4 Then
+                            ElseIf 人通口Row = 4 Then
                                 Radio人通口符号5.Checked = False
                                 Radio人通口符号5.Checked = True
                                 Radio人通口符号5.Text = ma.mh.Beta人通口(4, 0)
 
-                            ElseIf bik = 5 Then
+                            ElseIf 人通口Row = 5 Then
                                 Radio人通口符号6.Checked = False
                                 Radio人通口符号6.Checked = True
                                 Radio人通口符号6.Text = ma.mh.Beta人通口(5, 0)
 
-                            ElseIf bik = 6 Then
+                            ElseIf 人通口Row = 6 Then
                                 Radio人通口符号7.Checked = False
                                 Radio人通口符号7.Checked = True
                                 Radio人通口符号7.Text = ma.mh.Beta人通口(6, 0)
 
-                            ElseIf bik = 7 Then
+                            ElseIf 人通口Row = 7 Then
                                 Radio人通口符号8.Checked = False
                                 Radio人通口符号8.Checked = True
                                 Radio人通口符号8.Text = ma.mh.Beta人通口(7, 0)
 
-                            ElseIf bik = 8 Then
+                            ElseIf 人通口Row = 8 Then
                                 Radio人通口符号9.Checked = False
                                 Radio人通口符号9.Checked = True
                                 Radio人通口符号9.Text = ma.mh.Beta人通口(8, 0)
-                            ElseIf bik = 9 Then
+                            ElseIf 人通口Row = 9 Then
                                 Radio人通口符号10.Checked = False
                                 Radio人通口符号10.Checked = True
                                 Radio人通口符号10.Text = ma.mh.Beta人通口(9, 0)
@@ -629,13 +629,13 @@ zz:
 
     ''' <summary>
     ''' Reordering takes two double-clicks. The first lifts an entry out of the list, and the second
-    ''' drops it above the entry clicked. Double-clicks are ignored when bhw is True.
+    ''' drops it above the entry clicked. Double-clicks are ignored when 並替CopyMode is True.
     ''' </summary>
     Private Sub List並替_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles List並替.DoubleClick
         'データ並替はダブルクリックで開始。移設はダブルクリック２度のシーケンス
 
-        If bhw Then Exit Sub
-        If bjo = True And bjp = False And List並替.SelectedIndex = -1 Then Exit Sub
+        If 並替CopyMode Then Exit Sub
+        If 並替ModeOn = True And 並替ItemPicked = False And List並替.SelectedIndex = -1 Then Exit Sub
 
         ' The move buttons stay off once a double-click sequence starts, so they cannot act on a
         ' list with an entry held out.
@@ -643,12 +643,12 @@ zz:
         Button並替下移動.Enabled = False
 
         ' The entry's text stays on the clipboard until the second double-click.
-        If bjo = True And bjp = False Then                       'データ並替１回目のダブルクリック
+        If 並替ModeOn = True And 並替ItemPicked = False Then                       'データ並替１回目のダブルクリック
             My.Computer.Clipboard.SetText(List並替.SelectedItem.ToString)
             List並替.Items.RemoveAt(List並替.SelectedIndex)
             Label伝言.Text = ma.ml.Τщ
-            bjp = True
-        ElseIf bjo = True And bjp = True Then                    'データ並替２回目のダブルクリック
+            並替ItemPicked = True
+        ElseIf 並替ModeOn = True And 並替ItemPicked = True Then                    'データ並替２回目のダブルクリック
             ' The held entry goes in at the position of the entry clicked second, which pushes
             ' that entry down, or at the end when no entry is selected.
             If List並替.SelectedIndex = -1 Then
@@ -656,19 +656,19 @@ zz:
             Else
                 List並替.Items.Insert(List並替.SelectedIndex, My.Computer.Clipboard.GetText)
             End If
-            ' Unchecking runs Check並替_CheckedChanged. That ends reorder mode, clears bjo and bjp,
+            ' Unchecking runs Check並替_CheckedChanged. That ends reorder mode, clears 並替ModeOn and 並替ItemPicked,
             ' and disables the move and register buttons.
             Check並替.Checked = False
             Label伝言.Text = ma.ml.Τр
-            bjp = False
-            bjp = False
+            並替ItemPicked = False
+            並替ItemPicked = False
         Else
             ' If Check並替 is already unchecked, this raises no CheckedChanged and only resets the
             ' message.
             Check並替.Checked = False
             Label伝言.Text = ma.ml.Τр
-            bjp = False
-            bjp = False
+            並替ItemPicked = False
+            並替ItemPicked = False
         End If
 
     End Sub

@@ -42,7 +42,7 @@ Partial Public Class betakiso
 
         Kz = 0
         ' False puts the shared panel into reorder mode. 複写 sets True and hides the move buttons.
-        bhw = False
+        並替CopyMode = False
         Check並替.Visible = True
         Button並替上移動.Visible = True  'データ並替
         Button並替下移動.Visible = True
@@ -51,7 +51,7 @@ Partial Public Class betakiso
         Label伝言.Text = ml.Τр()
         Panel並替.Height = 210
         List並替.Items.Clear()
-        If bje = 1 Then
+        If ActiveTabKind = 1 Then
             ' The count covers rows 0 to 5, but only rows 0 and 1 are listed.
             For I = 0 To 5
                 If Beta接地圧(I, 0) <> "" Then
@@ -80,7 +80,7 @@ Partial Public Class betakiso
                 List並替.Items.Add(ml.二段目下がり寸法())
             End If
 
-        ElseIf bje = 2 Then  'スラブ配筋表並替
+        ElseIf ActiveTabKind = 2 Then  'スラブ配筋表並替
             ' The count covers rows 0 to 9, but only rows 0 to 2 are listed.
             For I = 0 To 9
                 If Betaスラブ(I, 0) <> "" Then
@@ -109,7 +109,7 @@ Partial Public Class betakiso
             Else
                 List並替.Items.Add(ml.上３段目寸法())
             End If
-        ElseIf bje = 3 Then  '基礎梁配筋表並替
+        ElseIf ActiveTabKind = 3 Then  '基礎梁配筋表並替
             For I = 0 To 9
                 If Beta基礎梁(I, 0) <> "" Then
                     Kz = Kz + 1
@@ -137,7 +137,7 @@ Partial Public Class betakiso
             Else
                 List並替.Items.Add(ml.上３段目寸法())
             End If
-        ElseIf bje = 5 Then  '人通口部位表並替
+        ElseIf ActiveTabKind = 5 Then  '人通口部位表並替
             For I = 0 To 9
                 If Beta人通口(I, 0) <> "" Then
                     Kz = Kz + 1
@@ -183,7 +183,7 @@ Partial Public Class betakiso
 
         Kz = 0
         Kzs = ""
-        bhw = True
+        並替CopyMode = True
         Check並替.Visible = False
         Button並替上移動.Visible = False
         Button並替下移動.Visible = False
@@ -193,13 +193,13 @@ Partial Public Class betakiso
         Button並替登録.Enabled = True
         Panel並替.Height = 210
         List並替.Items.Clear()
-        If bje = 1 Then
-            If Beta接地圧(bjf, 0) <> "" Then
-                ' The row number shown is one-based, so bjf = 2 is shown as "3" followed by the
+        If ActiveTabKind = 1 Then
+            If Beta接地圧(接地圧Row, 0) <> "" Then
+                ' The row number shown is one-based, so 接地圧Row = 2 is shown as "3" followed by the
                 ' 下がり() text.
-                Kzs = (bjf + 1) & ml.下がり() & Beta接地圧(bjf, 0)
+                Kzs = (接地圧Row + 1) & ml.下がり() & Beta接地圧(接地圧Row, 0)
             Else
-                Kzs = (bjf + 1) & ml.下がり寸法()
+                Kzs = (接地圧Row + 1) & ml.下がり寸法()
             End If
             ' The mode, buttons and list are already changed before this prompt, so answering No
             ' leaves the panel hidden with those settings.
@@ -227,11 +227,11 @@ Partial Public Class betakiso
             Else
                 List並替.Items.Add(ml.二段目下がり寸法())
             End If
-        ElseIf bje = 2 Then  'スラブ配筋表複写
-            If Betaスラブ(bjg, 0) <> "" Then
-                Kzs = (bjg + 1) & ml.下がり() & Betaスラブ(bjg, 0)
+        ElseIf ActiveTabKind = 2 Then  'スラブ配筋表複写
+            If Betaスラブ(スラブRow, 0) <> "" Then
+                Kzs = (スラブRow + 1) & ml.下がり() & Betaスラブ(スラブRow, 0)
             Else
-                Kzs = (bjg + 1) & ml.下がり寸法()
+                Kzs = (スラブRow + 1) & ml.下がり寸法()
             End If
             If MessageBox.Show(ml.複写確認() & Kzs & ml.複写します(), ml.確認タイトル(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.Yes Then
                 Exit Sub
@@ -261,11 +261,11 @@ Partial Public Class betakiso
             Else
                 List並替.Items.Add(ml.上３段目寸法())
             End If
-        ElseIf bje = 3 Then  '基礎梁配筋表複写
-            If Beta基礎梁(bjl, 0) <> "" Then
-                Kzs = (bjl + 1) & ml.下がり() & Beta基礎梁(bjl, 0)
+        ElseIf ActiveTabKind = 3 Then  '基礎梁配筋表複写
+            If Beta基礎梁(基礎梁Row, 0) <> "" Then
+                Kzs = (基礎梁Row + 1) & ml.下がり() & Beta基礎梁(基礎梁Row, 0)
             Else
-                Kzs = (bjl + 1) & ml.下がり寸法()
+                Kzs = (基礎梁Row + 1) & ml.下がり寸法()
             End If
             If MessageBox.Show(ml.複写確認() & Kzs & ml.複写します(), ml.確認タイトル(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.Yes Then
                 Exit Sub
@@ -295,12 +295,12 @@ Partial Public Class betakiso
             Else
                 List並替.Items.Add(ml.上３段目寸法())
             End If
-        ElseIf bje = 5 Then  '人通口部位表複写
+        ElseIf ActiveTabKind = 5 Then  '人通口部位表複写
 
-            If Beta人通口(bik, 0) <> "" Then
-                Kzs = (bik + 1) & ml.下がり() & Beta人通口(bik, 0)
+            If Beta人通口(人通口Row, 0) <> "" Then
+                Kzs = (人通口Row + 1) & ml.下がり() & Beta人通口(人通口Row, 0)
             Else
-                Kzs = (bik + 1) & ml.下がり寸法()
+                Kzs = (人通口Row + 1) & ml.下がり寸法()
             End If
             If MessageBox.Show(ml.複写確認() & Kzs & ml.複写します(), ml.確認タイトル(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.Yes Then
                 Exit Sub
@@ -380,8 +380,8 @@ Partial Public Class betakiso
         Else
             MessageBox.Show(ml.上端筋下側二列目の段差は環境設定されます(), ml.ғ(), MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
         End If
-        ' 風圧地震クリア runs only while bih is False.
-        If bih = False Then
+        ' 風圧地震クリア runs only while 水平荷重Filling is False.
+        If 水平荷重Filling = False Then
             Call 風圧地震クリア()
         End If
 

@@ -10,7 +10,7 @@ Partial Public Class betakiso
 
 
     ''' <summary>
-    ''' Draws one report page per PrintPage call. bip is the section index and picks the Case. bix
+    ''' Draws one report page per PrintPage call. BetaPrintSectionNo is the section index and picks the Case. BetaPrintSheetNo
     ''' counts sheets within a section that spans several calls. After drawing a page the handler
     ''' returns at once with HasMorePages set. When no later tick box is on, the counters are reset
     ''' and HasMorePages is False.
@@ -44,9 +44,9 @@ On Error GoTo Label1
 
                 ' Full sequence for Kaidate 0: 0 cover, 1 and 2 plan sheets, 3 building weight, 4
                 ' shear (Call_Cad 1013), 5 horizontal load (1015), 6 ground pressure (1016), 7
-                ' slab (1017), 8 beam (1018), 9 access opening. bip 100 matches no Case, so a call
+                ' slab (1017), 8 beam (1018), 9 access opening. BetaPrintSectionNo 100 matches no Case, so a call
                 ' with that value draws nothing.
-                Select Case bip
+                Select Case BetaPrintSectionNo
 
                     Case 0
                         If tDefaultFonttS IsNot Nothing Then
@@ -68,20 +68,20 @@ On Error GoTo Label1
                                 Checkベタ基礎基礎梁算定.Checked = False And _
                                 Checkベタ基礎人通口算定.Checked = False Then
 
-                                ' End of report. bip 100 matches no Case in any block, bix returns
+                                ' End of report. BetaPrintSectionNo 100 matches no Case in any block, BetaPrintSheetNo returns
                                 ' to 1, the other counters are cleared, and the two ma.mh values
                                 ' are set to 1.
-                                bip = 100 '印刷番号を設定
-                                bix = 1
+                                BetaPrintSectionNo = 100 '印刷番号を設定
+                                BetaPrintSheetNo = 1
 
-                                bjc = 1
+                                BetaPrintPageNo = 1
                                 biy = 0
-                                biz = 0
+                                PrintスラブRow = 0
                                 bja = 0
-                                bjb = 0
+                                Print人通口Row = 0
 
-                                ' ma.mh.ベタ基礎印刷NO and ベタ基礎印刷MMkai are assigned alongside bip and
-                                ' bix at each step, so code outside this form sees the current
+                                ' ma.mh.ベタ基礎印刷NO and ベタ基礎印刷MMkai are assigned alongside BetaPrintSectionNo and
+                                ' BetaPrintSheetNo at each step, so code outside this form sees the current
                                 ' position.
                                 ma.mh.ベタ基礎印刷NO = 1
                                 ma.mh.ベタ基礎印刷MMkai = 1
@@ -90,22 +90,22 @@ On Error GoTo Label1
                                 e.HasMorePages = False '１つ印刷時
                                 Exit Sub
                             Else
-                                ' More pages follow the cover, so bip moves to 1 and the next call
+                                ' More pages follow the cover, so BetaPrintSectionNo moves to 1 and the next call
                                 ' starts at the plan sheets.
-                                bix = 1
-                                bip = bip + 1
-                                ma.mh.ベタ基礎印刷MMkai = bix
-                                ma.mh.ベタ基礎印刷NO = bip
+                                BetaPrintSheetNo = 1
+                                BetaPrintSectionNo = BetaPrintSectionNo + 1
+                                ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
+                                ma.mh.ベタ基礎印刷NO = BetaPrintSectionNo
                                 e.HasMorePages = True 'リスト印刷時
                                 Exit Sub
                             End If
                         Else
                             ' With the cover box off, nothing is drawn on this call and
-                            ' HasMorePages is not set here. Only bip and its mirror advance.
-                            bix = 1
-                            bip = bip + 1
-                            ma.mh.ベタ基礎印刷MMkai = bix
-                            ma.mh.ベタ基礎印刷NO = bip
+                            ' HasMorePages is not set here. Only BetaPrintSectionNo and its mirror advance.
+                            BetaPrintSheetNo = 1
+                            BetaPrintSectionNo = BetaPrintSectionNo + 1
+                            ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
+                            ma.mh.ベタ基礎印刷NO = BetaPrintSectionNo
                         End If
                     Case 1
                         If tDefaultFonttS IsNot Nothing Then
@@ -113,35 +113,35 @@ On Error GoTo Label1
                             tDefaultFonttS.Items(ma.ml.obc).Enabled = False
                         End If
 
-                        ' For Kaidate 0 the plan sheets take two calls in this case: one with bix
-                        ' 1 and one with bix 4.
+                        ' For Kaidate 0 the plan sheets take two calls in this case: one with BetaPrintSheetNo
+                        ' 1 and one with BetaPrintSheetNo 4.
                         If Me.Checkベタ基礎面積長さ.Checked = True Then
                             My.Forms.maincad.ヘッダー01作図(e.Graphics)
                             My.Forms.maincad.平面図凡例作図(e.Graphics)
                             My.Forms.maincad.グリッド作図(e.Graphics)
                             My.Forms.maincad.一般床作図(e.Graphics)
-                            ' bix goes from 1 to 4 while bip stays at 1, so the next call runs
-                            ' this case again with bix 4.
-                            If bix = 1 Then
-                                bix = 4
-                                ma.mh.ベタ基礎印刷MMkai = bix
+                            ' BetaPrintSheetNo goes from 1 to 4 while BetaPrintSectionNo stays at 1, so the next call runs
+                            ' this case again with BetaPrintSheetNo 4.
+                            If BetaPrintSheetNo = 1 Then
+                                BetaPrintSheetNo = 4
+                                ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
                                 e.HasMorePages = True '１つ印刷時
                                 Exit Sub
-                            ElseIf bix = 4 Then
-                                bix = 1
-                                bip = bip + 1
-                                ma.mh.ベタ基礎印刷MMkai = bix
-                                ma.mh.ベタ基礎印刷NO = bip
+                            ElseIf BetaPrintSheetNo = 4 Then
+                                BetaPrintSheetNo = 1
+                                BetaPrintSectionNo = BetaPrintSectionNo + 1
+                                ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
+                                ma.mh.ベタ基礎印刷NO = BetaPrintSectionNo
                                 e.HasMorePages = True '１つ印刷時
                             End If
                             Exit Sub
                         Else
-                            ' With the plans off, bip goes up by 2. This skips Case 2 as well,
+                            ' With the plans off, BetaPrintSectionNo goes up by 2. This skips Case 2 as well,
                             ' since Case 2 tests the same box and calls the same four routines.
-                            bix = 1
-                            bip = bip + 2
-                            ma.mh.ベタ基礎印刷MMkai = bix
-                            ma.mh.ベタ基礎印刷NO = bip
+                            BetaPrintSheetNo = 1
+                            BetaPrintSectionNo = BetaPrintSectionNo + 2
+                            ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
+                            ma.mh.ベタ基礎印刷NO = BetaPrintSectionNo
                         End If
                     Case 2
                         If tDefaultFonttS IsNot Nothing Then
@@ -162,13 +162,13 @@ On Error GoTo Label1
      Me.Checkベタ基礎基礎梁算定.Checked = False And _
                         Me.Checkベタ基礎人通口算定.Checked = False Then
 
-                                bip = 100 '印刷番号を設定
-                                bix = 1
-                                bjc = 1
+                                BetaPrintSectionNo = 100 '印刷番号を設定
+                                BetaPrintSheetNo = 1
+                                BetaPrintPageNo = 1
                                 biy = 0
-                                biz = 0
+                                PrintスラブRow = 0
                                 bja = 0
-                                bjb = 0
+                                Print人通口Row = 0
 
                                 ma.mh.ベタ基礎印刷NO = 1
                                 ma.mh.ベタ基礎印刷MMkai = 1
@@ -177,18 +177,18 @@ On Error GoTo Label1
                                 e.HasMorePages = False '１つ印刷時
                                 Exit Sub
                             Else
-                                bix = 1
-                                bip = bip + 1
-                                ma.mh.ベタ基礎印刷MMkai = bix
-                                ma.mh.ベタ基礎印刷NO = bip
+                                BetaPrintSheetNo = 1
+                                BetaPrintSectionNo = BetaPrintSectionNo + 1
+                                ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
+                                ma.mh.ベタ基礎印刷NO = BetaPrintSectionNo
                                 e.HasMorePages = True 'リスト印刷時
                                 Exit Sub
                             End If
                         Else
-                            bix = 1
-                            bip = bip + 1
-                            ma.mh.ベタ基礎印刷MMkai = bix
-                            ma.mh.ベタ基礎印刷NO = bip
+                            BetaPrintSheetNo = 1
+                            BetaPrintSectionNo = BetaPrintSectionNo + 1
+                            ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
+                            ma.mh.ベタ基礎印刷NO = BetaPrintSectionNo
                         End If
                     Case 3
                         If tDefaultFonttS IsNot Nothing Then
@@ -208,14 +208,14 @@ On Error GoTo Label1
          Checkベタ基礎基礎梁算定.Checked = False And _
          Checkベタ基礎人通口算定.Checked = False Then
 
-                                bip = 100 '印刷番号を設定
-                                bix = 1
+                                BetaPrintSectionNo = 100 '印刷番号を設定
+                                BetaPrintSheetNo = 1
 
-                                bjc = 1
+                                BetaPrintPageNo = 1
                                 biy = 0
-                                biz = 0
+                                PrintスラブRow = 0
                                 bja = 0
-                                bjb = 0
+                                Print人通口Row = 0
 
                                 ma.mh.ベタ基礎印刷NO = 1
                                 ma.mh.ベタ基礎印刷MMkai = 1
@@ -224,18 +224,18 @@ On Error GoTo Label1
                                 e.HasMorePages = False '１つ印刷時
                                 Exit Sub
                             Else
-                                bix = 1
-                                bip = bip + 1
-                                ma.mh.ベタ基礎印刷MMkai = bix
-                                ma.mh.ベタ基礎印刷NO = bip
+                                BetaPrintSheetNo = 1
+                                BetaPrintSectionNo = BetaPrintSectionNo + 1
+                                ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
+                                ma.mh.ベタ基礎印刷NO = BetaPrintSectionNo
                                 e.HasMorePages = True 'リスト印刷時
                                 Exit Sub
                             End If
                         Else
-                            bix = 1
-                            bip = bip + 1
-                            ma.mh.ベタ基礎印刷MMkai = bix
-                            ma.mh.ベタ基礎印刷NO = bip
+                            BetaPrintSheetNo = 1
+                            BetaPrintSectionNo = BetaPrintSectionNo + 1
+                            ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
+                            ma.mh.ベタ基礎印刷NO = BetaPrintSectionNo
                         End If
                     Case 4
                         If tDefaultFonttS IsNot Nothing Then
@@ -256,18 +256,18 @@ On Error GoTo Label1
                             Checkベタ基礎基礎梁算定.Checked = False And _
                             Checkベタ基礎人通口算定.Checked = False Then
 
-                                ' This end differs from the others. bip goes to 0 instead of 100,
-                                ' bjc to 0, and ベタ基礎印刷頁 is cleared. PrintPreviewDialog1.Document
-                                ' is not reassigned. With bip at 0, the next call matches Case 0
+                                ' This end differs from the others. BetaPrintSectionNo goes to 0 instead of 100,
+                                ' BetaPrintPageNo to 0, and ベタ基礎印刷頁 is cleared. PrintPreviewDialog1.Document
+                                ' is not reassigned. With BetaPrintSectionNo at 0, the next call matches Case 0
                                 ' again.
-                                bip = 0 '印刷番号を設定
-                                bix = 1
+                                BetaPrintSectionNo = 0 '印刷番号を設定
+                                BetaPrintSheetNo = 1
 
-                                bjc = 0
+                                BetaPrintPageNo = 0
                                 biy = 0
-                                biz = 0
+                                PrintスラブRow = 0
                                 bja = 0
-                                bjb = 0
+                                Print人通口Row = 0
 
                                 ma.mh.ベタ基礎印刷NO = 1
                                 ma.mh.ベタ基礎印刷MMkai = 1
@@ -277,18 +277,18 @@ On Error GoTo Label1
 
                                 Exit Sub
                             Else
-                                bix = 1
-                                bip = bip + 1
-                                ma.mh.ベタ基礎印刷MMkai = bix
-                                ma.mh.ベタ基礎印刷NO = bip
+                                BetaPrintSheetNo = 1
+                                BetaPrintSectionNo = BetaPrintSectionNo + 1
+                                ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
+                                ma.mh.ベタ基礎印刷NO = BetaPrintSectionNo
                                 e.HasMorePages = True 'リスト印刷時
                                 Exit Sub
                             End If
                         Else
-                            bix = 1
-                            bip = bip + 1
-                            ma.mh.ベタ基礎印刷MMkai = bix
-                            ma.mh.ベタ基礎印刷NO = bip
+                            BetaPrintSheetNo = 1
+                            BetaPrintSectionNo = BetaPrintSectionNo + 1
+                            ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
+                            ma.mh.ベタ基礎印刷NO = BetaPrintSectionNo
                         End If
                     Case 5
                         If tDefaultFonttS IsNot Nothing Then
@@ -308,14 +308,14 @@ On Error GoTo Label1
                             Checkベタ基礎基礎梁算定.Checked = False And _
                             Checkベタ基礎人通口算定.Checked = False Then
 
-                                bip = 100 '印刷番号を設定
-                                bix = 1
+                                BetaPrintSectionNo = 100 '印刷番号を設定
+                                BetaPrintSheetNo = 1
 
-                                bjc = 1
+                                BetaPrintPageNo = 1
                                 biy = 0
-                                biz = 0
+                                PrintスラブRow = 0
                                 bja = 0
-                                bjb = 0
+                                Print人通口Row = 0
 
                                 ma.mh.ベタ基礎印刷NO = 1
                                 ma.mh.ベタ基礎印刷MMkai = 1
@@ -324,18 +324,18 @@ On Error GoTo Label1
                                 e.HasMorePages = False '１つ印刷時
                                 Exit Sub
                             Else
-                                bix = 1
-                                bip = bip + 1
-                                ma.mh.ベタ基礎印刷MMkai = bix
-                                ma.mh.ベタ基礎印刷NO = bip
+                                BetaPrintSheetNo = 1
+                                BetaPrintSectionNo = BetaPrintSectionNo + 1
+                                ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
+                                ma.mh.ベタ基礎印刷NO = BetaPrintSectionNo
                                 e.HasMorePages = True 'リスト印刷時
                                 Exit Sub
                             End If
                         Else
-                            bix = 1
-                            bip = bip + 1
-                            ma.mh.ベタ基礎印刷MMkai = bix
-                            ma.mh.ベタ基礎印刷NO = bip
+                            BetaPrintSheetNo = 1
+                            BetaPrintSectionNo = BetaPrintSectionNo + 1
+                            ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
+                            ma.mh.ベタ基礎印刷NO = BetaPrintSectionNo
                         End If
                     Case 6
                         If tDefaultFonttS IsNot Nothing Then
@@ -351,13 +351,13 @@ On Error GoTo Label1
                             Checkベタ基礎基礎梁算定.Checked = False And _
                             Checkベタ基礎人通口算定.Checked = False Then
 
-                                bip = 100 '印刷番号を設定
-                                bix = 1
-                                bjc = 1
+                                BetaPrintSectionNo = 100 '印刷番号を設定
+                                BetaPrintSheetNo = 1
+                                BetaPrintPageNo = 1
                                 biy = 0
-                                biz = 0
+                                PrintスラブRow = 0
                                 bja = 0
-                                bjb = 0
+                                Print人通口Row = 0
 
                                 ma.mh.ベタ基礎印刷NO = 1
                                 ma.mh.ベタ基礎印刷MMkai = 1
@@ -366,18 +366,18 @@ On Error GoTo Label1
                                 e.HasMorePages = False '１つ印刷時
                                 Exit Sub
                             Else
-                                bix = 1
-                                bip = bip + 1
-                                ma.mh.ベタ基礎印刷MMkai = bix
-                                ma.mh.ベタ基礎印刷NO = bip
+                                BetaPrintSheetNo = 1
+                                BetaPrintSectionNo = BetaPrintSectionNo + 1
+                                ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
+                                ma.mh.ベタ基礎印刷NO = BetaPrintSectionNo
                                 e.HasMorePages = True 'リスト印刷時
                                 Exit Sub
                             End If
                         Else
-                            bix = 1
-                            bip = bip + 1
-                            ma.mh.ベタ基礎印刷MMkai = bix
-                            ma.mh.ベタ基礎印刷NO = bip
+                            BetaPrintSheetNo = 1
+                            BetaPrintSectionNo = BetaPrintSectionNo + 1
+                            ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
+                            ma.mh.ベタ基礎印刷NO = BetaPrintSectionNo
                         End If
                     Case 7
                         If tDefaultFonttS IsNot Nothing Then
@@ -389,21 +389,21 @@ On Error GoTo Label1
                         If Checkベタ基礎基礎スラブ算定.Checked = True Then
                             Call Call_Cad(1017, e.Graphics)
                             Call tag()
-                            ' While bix is above 1 after Call_Cad and tag, bip stays unchanged
+                            ' While BetaPrintSheetNo is above 1 after Call_Cad and tag, BetaPrintSectionNo stays unchanged
                             ' and the next call runs this case again. The end test runs only once
-                            ' bix is 1.
-                            If bix > 1 Then
+                            ' BetaPrintSheetNo is 1.
+                            If BetaPrintSheetNo > 1 Then
                                 e.HasMorePages = True 'リスト印刷時
                             ElseIf Checkベタ基礎基礎梁算定.Checked = False And _
                             Checkベタ基礎人通口算定.Checked = False Then
 
-                                bip = 100 '印刷番号を設定
-                                bix = 1
-                                bjc = 1
+                                BetaPrintSectionNo = 100 '印刷番号を設定
+                                BetaPrintSheetNo = 1
+                                BetaPrintPageNo = 1
                                 biy = 0
-                                biz = 0
+                                PrintスラブRow = 0
                                 bja = 0
-                                bjb = 0
+                                Print人通口Row = 0
 
                                 ma.mh.ベタ基礎印刷NO = 1
                                 ma.mh.ベタ基礎印刷MMkai = 1
@@ -411,18 +411,18 @@ On Error GoTo Label1
                                 Me.PrintPreviewDialog1.Document = Me.PrintDocument2
                                 e.HasMorePages = False '１つ印刷時
                             Else
-                                bix = 1
-                                bip = bip + 1
-                                ma.mh.ベタ基礎印刷MMkai = bix
-                                ma.mh.ベタ基礎印刷NO = bip
+                                BetaPrintSheetNo = 1
+                                BetaPrintSectionNo = BetaPrintSectionNo + 1
+                                ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
+                                ma.mh.ベタ基礎印刷NO = BetaPrintSectionNo
                                 e.HasMorePages = True 'リスト印刷時
                             End If
                             Exit Sub
                         Else
-                            bix = 1
-                            bip = bip + 1
-                            ma.mh.ベタ基礎印刷MMkai = bix
-                            ma.mh.ベタ基礎印刷NO = bip
+                            BetaPrintSheetNo = 1
+                            BetaPrintSectionNo = BetaPrintSectionNo + 1
+                            ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
+                            ma.mh.ベタ基礎印刷NO = BetaPrintSectionNo
                         End If
                     Case 8
                         If tDefaultFonttS IsNot Nothing Then
@@ -434,58 +434,58 @@ On Error GoTo Label1
                         If Checkベタ基礎基礎梁算定.Checked = True Then
                             Call Call_Cad(1018, e.Graphics)
                             Call tag()
-                            ' Same continuation rule as the slab case: bix above 1 keeps bip at 8.
-                            If bix > 1 Then
+                            ' Same continuation rule as the slab case: BetaPrintSheetNo above 1 keeps BetaPrintSectionNo at 8.
+                            If BetaPrintSheetNo > 1 Then
                                 e.HasMorePages = True 'リスト印刷時
                             ElseIf Checkベタ基礎人通口算定.Checked = False Then
 
                                 ' This end does not reassign PrintPreviewDialog1.Document, unlike
                                 ' the ends in the earlier cases.
-                                bip = 100 '印刷番号を設定
-                                bix = 1
-                                bjc = 1
+                                BetaPrintSectionNo = 100 '印刷番号を設定
+                                BetaPrintSheetNo = 1
+                                BetaPrintPageNo = 1
                                 biy = 0
-                                biz = 0
+                                PrintスラブRow = 0
                                 bja = 0
-                                bjb = 0
+                                Print人通口Row = 0
 
                                 ma.mh.ベタ基礎印刷NO = 1
                                 ma.mh.ベタ基礎印刷MMkai = 1
                                 e.HasMorePages = False '１つ印刷時
                             Else
-                                bix = 1
-                                bip = bip + 1
-                                ma.mh.ベタ基礎印刷MMkai = bix
-                                ma.mh.ベタ基礎印刷NO = bip
+                                BetaPrintSheetNo = 1
+                                BetaPrintSectionNo = BetaPrintSectionNo + 1
+                                ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
+                                ma.mh.ベタ基礎印刷NO = BetaPrintSectionNo
                                 e.HasMorePages = True 'リスト印刷時
                             End If
                             Exit Sub
                         Else
-                            bix = 1
-                            bip = bip + 1
-                            ma.mh.ベタ基礎印刷MMkai = bix
-                            ma.mh.ベタ基礎印刷NO = bip
+                            BetaPrintSheetNo = 1
+                            BetaPrintSectionNo = BetaPrintSectionNo + 1
+                            ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
+                            ma.mh.ベタ基礎印刷NO = BetaPrintSectionNo
                         End If
                     ' The access-opening page is the last section and this case does not touch the
-                    ' ToolStrip. The report ends as soon as bix is 1.
+                    ' ToolStrip. The report ends as soon as BetaPrintSheetNo is 1.
                     Case 9
                         If Checkベタ基礎人通口算定.Checked = True Then
                             改ページ2(e.Graphics)
-                            If bix = 1 Then
-                                bip = 100 '印刷番号を設定
-                                bix = 1
-                                bjc = 1
+                            If BetaPrintSheetNo = 1 Then
+                                BetaPrintSectionNo = 100 '印刷番号を設定
+                                BetaPrintSheetNo = 1
+                                BetaPrintPageNo = 1
                                 biy = 0
-                                biz = 0
+                                PrintスラブRow = 0
                                 bja = 0
-                                bjb = 0
+                                Print人通口Row = 0
 
                                 ma.mh.ベタ基礎印刷NO = 1
                                 ma.mh.ベタ基礎印刷MMkai = 1
                                 e.HasMorePages = False '１つ印刷時
                                 Exit Sub
                             Else
-                                ' With bix above 1, bip is kept and the next call draws this case
+                                ' With BetaPrintSheetNo above 1, BetaPrintSectionNo is kept and the next call draws this case
                                 ' again.
                                 e.HasMorePages = True 'リスト印刷時
                                 Exit Sub
@@ -493,13 +493,13 @@ On Error GoTo Label1
                         Else
                             ' If this box is off, reaching the last section still ends the report
                             ' with the full reset.
-                            bip = 100 '印刷番号を設定
-                            bix = 1
-                            bjc = 1
+                            BetaPrintSectionNo = 100 '印刷番号を設定
+                            BetaPrintSheetNo = 1
+                            BetaPrintPageNo = 1
                             biy = 0
-                            biz = 0
+                            PrintスラブRow = 0
                             bja = 0
-                            bjb = 0
+                            Print人通口Row = 0
 
                             ma.mh.ベタ基礎印刷NO = 1
                             ma.mh.ベタ基礎印刷MMkai = 1
@@ -511,9 +511,9 @@ On Error GoTo Label1
             Else
 
                 ' Short sequence for Kaidate 0: 0 cover, 2 plans, 3 simplified weight, 4 shear
-                ' through プリンタ計算量入力, then 5 to 9 as in the full sequence. bip is set to fixed
+                ' through プリンタ計算量入力, then 5 to 9 as in the full sequence. BetaPrintSectionNo is set to fixed
                 ' numbers here rather than incremented.
-                Select Case bip
+                Select Case BetaPrintSectionNo
                     Case 0
                         If tDefaultFonttS IsNot Nothing Then
                             '印刷ボタンを無効にする
@@ -532,13 +532,13 @@ On Error GoTo Label1
                                 Checkベタ基礎基礎梁算定.Checked = False And _
                                 Checkベタ基礎人通口算定.Checked = False Then
 
-                                bip = 100 '印刷番号を設定
-                                bix = 1
-                                bjc = 1
+                                BetaPrintSectionNo = 100 '印刷番号を設定
+                                BetaPrintSheetNo = 1
+                                BetaPrintPageNo = 1
                                 biy = 0
-                                biz = 0
+                                PrintスラブRow = 0
                                 bja = 0
-                                bjb = 0
+                                Print人通口Row = 0
 
                                 ma.mh.ベタ基礎印刷NO = 1
                                 ma.mh.ベタ基礎印刷MMkai = 1
@@ -550,21 +550,21 @@ On Error GoTo Label1
                                 e.HasMorePages = False '１つ印刷時
                                 Exit Sub
                             Else
-                                ' bip goes straight to 2, so Case 1 is never entered from the
+                                ' BetaPrintSectionNo goes straight to 2, so Case 1 is never entered from the
                                 ' cover.
-                                bip = 2
+                                BetaPrintSectionNo = 2
                                 ma.mh.ベタ基礎印刷NO = 2
                                 ma.mh.ベタ基礎印刷MMkai = 1
                                 e.HasMorePages = True 'リスト印刷時
                                 Exit Sub
                             End If
                         Else
-                            bip = 2
+                            BetaPrintSectionNo = 2
                             ma.mh.ベタ基礎印刷NO = 2
                             ma.mh.ベタ基礎印刷MMkai = 1
                         End If
 
-                    ' This case has no code. A call with bip 1 draws nothing and leaves the
+                    ' This case has no code. A call with BetaPrintSectionNo 1 draws nothing and leaves the
                     ' counters as they are.
                     Case 1
                     Case 2
@@ -573,7 +573,7 @@ On Error GoTo Label1
                             tDefaultFonttS.Items(ma.ml.obc).Enabled = False
                         End If
 
-                        ' In this sequence the plans are one sheet, and bix is not changed.
+                        ' In this sequence the plans are one sheet, and BetaPrintSheetNo is not changed.
                         If Me.Checkベタ基礎面積長さ.Checked = True Then
                             My.Forms.maincad.ヘッダー01作図(e.Graphics)
                             My.Forms.maincad.平面図凡例作図(e.Graphics)
@@ -586,13 +586,13 @@ On Error GoTo Label1
      Me.Checkベタ基礎基礎梁算定.Checked = False And _
                         Me.Checkベタ基礎人通口算定.Checked = False Then
 
-                                bip = 100 '印刷番号を設定
-                                bix = 1
-                                bjc = 1
+                                BetaPrintSectionNo = 100 '印刷番号を設定
+                                BetaPrintSheetNo = 1
+                                BetaPrintPageNo = 1
                                 biy = 0
-                                biz = 0
+                                PrintスラブRow = 0
                                 bja = 0
-                                bjb = 0
+                                Print人通口Row = 0
 
                                 ma.mh.ベタ基礎印刷NO = 1
                                 ma.mh.ベタ基礎印刷MMkai = 1
@@ -604,14 +604,14 @@ On Error GoTo Label1
                                 e.HasMorePages = False '１つ印刷時
                                 Exit Sub
                             Else
-                                bip = 3
+                                BetaPrintSectionNo = 3
                                 ma.mh.ベタ基礎印刷NO = 3
                                 ma.mh.ベタ基礎印刷MMkai = 1
                                 e.HasMorePages = True 'リスト印刷時
                                 Exit Sub
                             End If
                         Else
-                            bip = 3
+                            BetaPrintSectionNo = 3
                             ma.mh.ベタ基礎印刷NO = 3
                             ma.mh.ベタ基礎印刷MMkai = 1
                         End If
@@ -633,13 +633,13 @@ On Error GoTo Label1
          Checkベタ基礎基礎梁算定.Checked = False And _
          Checkベタ基礎人通口算定.Checked = False Then
 
-                                bip = 100 '印刷番号を設定
-                                bix = 1
-                                bjc = 1
+                                BetaPrintSectionNo = 100 '印刷番号を設定
+                                BetaPrintSheetNo = 1
+                                BetaPrintPageNo = 1
                                 biy = 0
-                                biz = 0
+                                PrintスラブRow = 0
                                 bja = 0
-                                bjb = 0
+                                Print人通口Row = 0
 
                                 ma.mh.ベタ基礎印刷NO = 1
                                 ma.mh.ベタ基礎印刷MMkai = 1
@@ -651,7 +651,7 @@ On Error GoTo Label1
                                 e.HasMorePages = False '１つ印刷時
                                 Exit Sub
                             Else
-                                bip = 4
+                                BetaPrintSectionNo = 4
                                 ma.mh.ベタ基礎印刷NO = 4
                                 ma.mh.ベタ基礎印刷MMkai = 1
                                 e.HasMorePages = True 'リスト印刷時
@@ -659,7 +659,7 @@ On Error GoTo Label1
                             End If
 
                         Else
-                            bip = 4
+                            BetaPrintSectionNo = 4
                             ma.mh.ベタ基礎印刷NO = 4
                             ma.mh.ベタ基礎印刷MMkai = 1
                         End If
@@ -681,15 +681,15 @@ On Error GoTo Label1
                             Checkベタ基礎基礎梁算定.Checked = False And _
                             Checkベタ基礎人通口算定.Checked = False Then
 
-                                ' Unlike the full sequence, the shear page ends with bip 100 and
+                                ' Unlike the full sequence, the shear page ends with BetaPrintSectionNo 100 and
                                 ' the document switch.
-                                bip = 100 '印刷番号を設定
-                                bix = 1
-                                bjc = 1
+                                BetaPrintSectionNo = 100 '印刷番号を設定
+                                BetaPrintSheetNo = 1
+                                BetaPrintPageNo = 1
                                 biy = 0
-                                biz = 0
+                                PrintスラブRow = 0
                                 bja = 0
-                                bjb = 0
+                                Print人通口Row = 0
 
                                 ma.mh.ベタ基礎印刷NO = 1
                                 ma.mh.ベタ基礎印刷MMkai = 1
@@ -701,14 +701,14 @@ On Error GoTo Label1
                                 e.HasMorePages = False '１つ印刷時
                                 Exit Sub
                             Else
-                                bip = 5
+                                BetaPrintSectionNo = 5
                                 ma.mh.ベタ基礎印刷NO = 5
                                 ma.mh.ベタ基礎印刷MMkai = 1
                                 e.HasMorePages = True 'リスト印刷時
                                 Exit Sub
                             End If
                         Else
-                            bip = 5
+                            BetaPrintSectionNo = 5
                             ma.mh.ベタ基礎印刷NO = 5
                             ma.mh.ベタ基礎印刷MMkai = 1
                         End If
@@ -728,13 +728,13 @@ On Error GoTo Label1
                             Checkベタ基礎基礎梁算定.Checked = False And _
                             Checkベタ基礎人通口算定.Checked = False Then
 
-                                bip = 100 '印刷番号を設定
-                                bix = 1
-                                bjc = 1
+                                BetaPrintSectionNo = 100 '印刷番号を設定
+                                BetaPrintSheetNo = 1
+                                BetaPrintPageNo = 1
                                 biy = 0
-                                biz = 0
+                                PrintスラブRow = 0
                                 bja = 0
-                                bjb = 0
+                                Print人通口Row = 0
 
                                 ma.mh.ベタ基礎印刷NO = 1
                                 ma.mh.ベタ基礎印刷MMkai = 1
@@ -746,14 +746,14 @@ On Error GoTo Label1
                                 e.HasMorePages = False '１つ印刷時
                                 Exit Sub
                             Else
-                                bip = 6
+                                BetaPrintSectionNo = 6
                                 ma.mh.ベタ基礎印刷NO = 6
                                 ma.mh.ベタ基礎印刷MMkai = 1
                                 e.HasMorePages = True 'リスト印刷時
                                 Exit Sub
                             End If
                         Else
-                            bip = 6
+                            BetaPrintSectionNo = 6
                             ma.mh.ベタ基礎印刷NO = 6
                             ma.mh.ベタ基礎印刷MMkai = 1
                         End If
@@ -772,13 +772,13 @@ On Error GoTo Label1
                             Checkベタ基礎基礎梁算定.Checked = False And _
                             Checkベタ基礎人通口算定.Checked = False Then
 
-                                bip = 100 '印刷番号を設定
-                                bix = 1
-                                bjc = 1
+                                BetaPrintSectionNo = 100 '印刷番号を設定
+                                BetaPrintSheetNo = 1
+                                BetaPrintPageNo = 1
                                 biy = 0
-                                biz = 0
+                                PrintスラブRow = 0
                                 bja = 0
-                                bjb = 0
+                                Print人通口Row = 0
 
                                 ma.mh.ベタ基礎印刷NO = 1
                                 ma.mh.ベタ基礎印刷MMkai = 1
@@ -790,7 +790,7 @@ On Error GoTo Label1
                                 e.HasMorePages = False '１つ印刷時
                                 Exit Sub
                             Else
-                                bip = 7
+                                BetaPrintSectionNo = 7
                                 ma.mh.ベタ基礎印刷NO = 7
                                 ma.mh.ベタ基礎印刷MMkai = 1
                                 e.HasMorePages = True 'リスト印刷時
@@ -798,7 +798,7 @@ On Error GoTo Label1
                             End If
                         Else
 
-                            bip = 7
+                            BetaPrintSectionNo = 7
                             ma.mh.ベタ基礎印刷NO = 7
                             ma.mh.ベタ基礎印刷MMkai = 1
                         End If
@@ -814,7 +814,7 @@ On Error GoTo Label1
                             Call tag()
                             ' The continuation check returns before the end test. This has the
                             ' same effect as the ElseIf form used in the full sequence.
-                            If bix > 1 Then
+                            If BetaPrintSheetNo > 1 Then
                                 e.HasMorePages = True 'リスト印刷時
                                 Exit Sub
                             End If
@@ -822,13 +822,13 @@ On Error GoTo Label1
                             If Checkベタ基礎基礎梁算定.Checked = False And _
                             Checkベタ基礎人通口算定.Checked = False Then
 
-                                bip = 100 '印刷番号を設定
-                                bix = 1
-                                bjc = 1
+                                BetaPrintSectionNo = 100 '印刷番号を設定
+                                BetaPrintSheetNo = 1
+                                BetaPrintPageNo = 1
                                 biy = 0
-                                biz = 0
+                                PrintスラブRow = 0
                                 bja = 0
-                                bjb = 0
+                                Print人通口Row = 0
 
                                 ma.mh.ベタ基礎印刷NO = 1
                                 ma.mh.ベタ基礎印刷MMkai = 1
@@ -838,14 +838,14 @@ On Error GoTo Label1
 
                                 e.HasMorePages = False '１つ印刷時
                             Else
-                                bip = 8
+                                BetaPrintSectionNo = 8
                                 ma.mh.ベタ基礎印刷NO = 8
                                 ma.mh.ベタ基礎印刷MMkai = 1
                                 e.HasMorePages = True 'リスト印刷時
                             End If
                             Exit Sub
                         Else
-                            bip = 8
+                            BetaPrintSectionNo = 8
                             ma.mh.ベタ基礎印刷NO = 8
                             ma.mh.ベタ基礎印刷MMkai = 1
                         End If
@@ -859,20 +859,20 @@ On Error GoTo Label1
                         If Checkベタ基礎基礎梁算定.Checked = True Then
                             Call Call_Cad(1018, e.Graphics)
                             Call tag()
-                            If bix > 1 Then
+                            If BetaPrintSheetNo > 1 Then
                                 e.HasMorePages = True 'リスト印刷時
                                 Exit Sub
                             End If
 
                             ' This end leaves PrintPreviewDialog1.Document as it is.
                             If Checkベタ基礎人通口算定.Checked = False Then
-                                bip = 100 '印刷番号を設定
-                                bix = 1
-                                bjc = 1
+                                BetaPrintSectionNo = 100 '印刷番号を設定
+                                BetaPrintSheetNo = 1
+                                BetaPrintPageNo = 1
                                 biy = 0
-                                biz = 0
+                                PrintスラブRow = 0
                                 bja = 0
-                                bjb = 0
+                                Print人通口Row = 0
 
                                 ma.mh.ベタ基礎印刷NO = 1
                                 ma.mh.ベタ基礎印刷MMkai = 1
@@ -880,30 +880,30 @@ On Error GoTo Label1
                                 e.HasMorePages = False '１つ印刷時
 
                             Else
-                                bip = 9
+                                BetaPrintSectionNo = 9
                                 ma.mh.ベタ基礎印刷NO = 9
                                 ma.mh.ベタ基礎印刷MMkai = 1
                                 e.HasMorePages = True 'リスト印刷時
                             End If
                             Exit Sub
                         Else
-                            bip = 9
+                            BetaPrintSectionNo = 9
                             ma.mh.ベタ基礎印刷NO = 9
                             ma.mh.ベタ基礎印刷MMkai = 1
                         End If
                     Case 9
                         If Checkベタ基礎人通口算定.Checked = True Then
                             改ページ2(e.Graphics)
-                            ' With bix above 1, HasMorePages is True and bip stays at 9. The call
+                            ' With BetaPrintSheetNo above 1, HasMorePages is True and BetaPrintSectionNo stays at 9. The call
                             ' then leaves through the Exit Sub after the Select.
-                            If bix = 1 Then
-                                bip = 100 '印刷番号を設定
-                                bix = 1
-                                bjc = 1
+                            If BetaPrintSheetNo = 1 Then
+                                BetaPrintSectionNo = 100 '印刷番号を設定
+                                BetaPrintSheetNo = 1
+                                BetaPrintPageNo = 1
                                 biy = 0
-                                biz = 0
+                                PrintスラブRow = 0
                                 bja = 0
-                                bjb = 0
+                                Print人通口Row = 0
 
                                 ma.mh.ベタ基礎印刷NO = 1
                                 ma.mh.ベタ基礎印刷MMkai = 1
@@ -913,13 +913,13 @@ On Error GoTo Label1
                                 e.HasMorePages = True 'リスト印刷時
                             End If
                         Else
-                            bip = 100 '印刷番号を設定
-                            bix = 1
-                            bjc = 1
+                            BetaPrintSectionNo = 100 '印刷番号を設定
+                            BetaPrintSheetNo = 1
+                            BetaPrintPageNo = 1
                             biy = 0
-                            biz = 0
+                            PrintスラブRow = 0
                             bja = 0
-                            bjb = 0
+                            Print人通口Row = 0
 
                             ma.mh.ベタ基礎印刷NO = 1
                             ma.mh.ベタ基礎印刷MMkai = 1
@@ -935,7 +935,7 @@ On Error GoTo Label1
             ' access opening.
             If ma.mh.KeisanHoho = 11 And ma.mh.建物重量選択Chk = True Then
 
-                Select Case bip
+                Select Case BetaPrintSectionNo
 
                     Case 0
                         If tDefaultFonttS IsNot Nothing Then
@@ -955,13 +955,13 @@ On Error GoTo Label1
                                 Checkベタ基礎基礎梁算定.Checked = False And _
                                 Checkベタ基礎人通口算定.Checked = False Then
 
-                                bip = 100 '印刷番号を設定
-                                bix = 1
-                                bjc = 1
+                                BetaPrintSectionNo = 100 '印刷番号を設定
+                                BetaPrintSheetNo = 1
+                                BetaPrintPageNo = 1
                                 biy = 0
-                                biz = 0
+                                PrintスラブRow = 0
                                 bja = 0
-                                bjb = 0
+                                Print人通口Row = 0
 
                                 ma.mh.ベタ基礎印刷NO = 1
                                 ma.mh.ベタ基礎印刷MMkai = 1
@@ -970,18 +970,18 @@ On Error GoTo Label1
                                 e.HasMorePages = False '１つ印刷時
                                 Exit Sub
                             Else
-                                bix = 1
-                                bip = bip + 1
-                                ma.mh.ベタ基礎印刷MMkai = bix
-                                ma.mh.ベタ基礎印刷NO = bip
+                                BetaPrintSheetNo = 1
+                                BetaPrintSectionNo = BetaPrintSectionNo + 1
+                                ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
+                                ma.mh.ベタ基礎印刷NO = BetaPrintSectionNo
                                 e.HasMorePages = True 'リスト印刷時
                                 Exit Sub
                             End If
                         Else
-                            bix = 1
-                            bip = bip + 1
-                            ma.mh.ベタ基礎印刷MMkai = bix
-                            ma.mh.ベタ基礎印刷NO = bip
+                            BetaPrintSheetNo = 1
+                            BetaPrintSectionNo = BetaPrintSectionNo + 1
+                            ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
+                            ma.mh.ベタ基礎印刷NO = BetaPrintSectionNo
                         End If
 
                     Case 1
@@ -995,33 +995,33 @@ On Error GoTo Label1
                             My.Forms.maincad.平面図凡例作図(e.Graphics)
                             My.Forms.maincad.グリッド作図(e.Graphics)
                             My.Forms.maincad.一般床作図(e.Graphics)
-                            ' For Kaidate 1 this case draws three sheets, with bix going 1, then
-                            ' 2, then 4. After that, bip moves to 2 and bix returns to 1.
-                            If bix = 1 Then
-                                bix = 2
-                                ma.mh.ベタ基礎印刷MMkai = bix
+                            ' For Kaidate 1 this case draws three sheets, with BetaPrintSheetNo going 1, then
+                            ' 2, then 4. After that, BetaPrintSectionNo moves to 2 and BetaPrintSheetNo returns to 1.
+                            If BetaPrintSheetNo = 1 Then
+                                BetaPrintSheetNo = 2
+                                ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
                                 e.HasMorePages = True '１つ印刷時
                                 Exit Sub
-                            ElseIf bix = 2 Then
-                                bix = 4
-                                ma.mh.ベタ基礎印刷MMkai = bix
+                            ElseIf BetaPrintSheetNo = 2 Then
+                                BetaPrintSheetNo = 4
+                                ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
                                 e.HasMorePages = True '１つ印刷時
                                 Exit Sub
-                            ElseIf bix = 4 Then
-                                bix = 1
-                                bip = bip + 1
-                                ma.mh.ベタ基礎印刷MMkai = bix
-                                ma.mh.ベタ基礎印刷NO = bip
+                            ElseIf BetaPrintSheetNo = 4 Then
+                                BetaPrintSheetNo = 1
+                                BetaPrintSectionNo = BetaPrintSectionNo + 1
+                                ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
+                                ma.mh.ベタ基礎印刷NO = BetaPrintSectionNo
                                 e.HasMorePages = True '１つ印刷時
                             End If
                             Exit Sub
                         Else
-                            bix = 1
-                            ' With the plans off, bip goes up by 2 and skips Case 2, which tests
+                            BetaPrintSheetNo = 1
+                            ' With the plans off, BetaPrintSectionNo goes up by 2 and skips Case 2, which tests
                             ' the same box.
-                            bip = bip + 2
-                            ma.mh.ベタ基礎印刷MMkai = bix
-                            ma.mh.ベタ基礎印刷NO = bip
+                            BetaPrintSectionNo = BetaPrintSectionNo + 2
+                            ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
+                            ma.mh.ベタ基礎印刷NO = BetaPrintSectionNo
                         End If
 
                     Case 2
@@ -1035,11 +1035,11 @@ On Error GoTo Label1
                             My.Forms.maincad.平面図凡例作図(e.Graphics)
                             My.Forms.maincad.グリッド作図(e.Graphics)
                             My.Forms.maincad.一般床作図(e.Graphics)
-                            ' Case 2 here draws with bix 1 and then bix 2 before the end test. It
-                            ' never sets bix to 4.
-                            If bix = 1 Then
-                                bix = 2
-                                ma.mh.ベタ基礎印刷MMkai = bix
+                            ' Case 2 here draws with BetaPrintSheetNo 1 and then BetaPrintSheetNo 2 before the end test. It
+                            ' never sets BetaPrintSheetNo to 4.
+                            If BetaPrintSheetNo = 1 Then
+                                BetaPrintSheetNo = 2
+                                ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
                                 e.HasMorePages = True '１つ印刷時
                                 Exit Sub
                             ElseIf Me.Checkベタ基礎建物重量.Checked = False And _
@@ -1050,13 +1050,13 @@ On Error GoTo Label1
                                 Me.Checkベタ基礎基礎梁算定.Checked = False And _
                                 Me.Checkベタ基礎人通口算定.Checked = False Then
 
-                                bip = 100 '印刷番号を設定
-                                bix = 1
-                                bjc = 1
+                                BetaPrintSectionNo = 100 '印刷番号を設定
+                                BetaPrintSheetNo = 1
+                                BetaPrintPageNo = 1
                                 biy = 0
-                                biz = 0
+                                PrintスラブRow = 0
                                 bja = 0
-                                bjb = 0
+                                Print人通口Row = 0
 
                                 ma.mh.ベタ基礎印刷NO = 1
                                 ma.mh.ベタ基礎印刷MMkai = 1
@@ -1065,18 +1065,18 @@ On Error GoTo Label1
                                 e.HasMorePages = False '１つ印刷時
                                 Exit Sub
                             Else
-                                bix = 1
-                                bip = bip + 1
-                                ma.mh.ベタ基礎印刷MMkai = bix
-                                ma.mh.ベタ基礎印刷NO = bip
+                                BetaPrintSheetNo = 1
+                                BetaPrintSectionNo = BetaPrintSectionNo + 1
+                                ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
+                                ma.mh.ベタ基礎印刷NO = BetaPrintSectionNo
                                 e.HasMorePages = True 'リスト印刷時
                                 Exit Sub
                             End If
                         Else
-                            bix = 1
-                            bip = bip + 1
-                            ma.mh.ベタ基礎印刷MMkai = bix
-                            ma.mh.ベタ基礎印刷NO = bip
+                            BetaPrintSheetNo = 1
+                            BetaPrintSectionNo = BetaPrintSectionNo + 1
+                            ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
+                            ma.mh.ベタ基礎印刷NO = BetaPrintSectionNo
                         End If
                     Case 3
                         If tDefaultFonttS IsNot Nothing Then
@@ -1087,21 +1087,21 @@ On Error GoTo Label1
                         Call tag()
                         If Checkベタ基礎建物重量.Checked = True Then
                             My.Forms.maincad.プリンタベタ基礎地耐力出力(e.Graphics)
-                            ' With the box on, the weight page in Case 3 always continues to bip 4
-                            ' with HasMorePages True. ベタ基礎印刷NO is set to 5, one above bip.
-                            bix = 1
-                            bip = bip + 1
-                            ma.mh.ベタ基礎印刷MMkai = bix
+                            ' With the box on, the weight page in Case 3 always continues to BetaPrintSectionNo 4
+                            ' with HasMorePages True. ベタ基礎印刷NO is set to 5, one above BetaPrintSectionNo.
+                            BetaPrintSheetNo = 1
+                            BetaPrintSectionNo = BetaPrintSectionNo + 1
+                            ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
                             ma.mh.ベタ基礎印刷NO = 5
                             e.HasMorePages = True 'リスト印刷時
                             Exit Sub
                         Else
-                            ' With the box off, bip jumps to 5 and skips Case 4, which tests the
+                            ' With the box off, BetaPrintSectionNo jumps to 5 and skips Case 4, which tests the
                             ' same box.
-                            bix = 1
-                            bip = 5
-                            ma.mh.ベタ基礎印刷MMkai = bix
-                            ma.mh.ベタ基礎印刷NO = bip
+                            BetaPrintSheetNo = 1
+                            BetaPrintSectionNo = 5
+                            ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
+                            ma.mh.ベタ基礎印刷NO = BetaPrintSectionNo
                         End If
                     Case 4
                         If tDefaultFonttS IsNot Nothing Then
@@ -1119,13 +1119,13 @@ On Error GoTo Label1
          Checkベタ基礎基礎梁算定.Checked = False And _
          Checkベタ基礎人通口算定.Checked = False Then
 
-                                bip = 100 '印刷番号を設定
-                                bix = 1
-                                bjc = 1
+                                BetaPrintSectionNo = 100 '印刷番号を設定
+                                BetaPrintSheetNo = 1
+                                BetaPrintPageNo = 1
                                 biy = 0
-                                biz = 0
+                                PrintスラブRow = 0
                                 bja = 0
-                                bjb = 0
+                                Print人通口Row = 0
 
                                 ma.mh.ベタ基礎印刷NO = 1
                                 ma.mh.ベタ基礎印刷MMkai = 1
@@ -1134,20 +1134,20 @@ On Error GoTo Label1
                                 e.HasMorePages = False '１つ印刷時
                                 Exit Sub
                             Else
-                                bix = 1
-                                bip = bip + 1
-                                ma.mh.ベタ基礎印刷MMkai = bix
-                                ma.mh.ベタ基礎印刷NO = bip
+                                BetaPrintSheetNo = 1
+                                BetaPrintSectionNo = BetaPrintSectionNo + 1
+                                ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
+                                ma.mh.ベタ基礎印刷NO = BetaPrintSectionNo
                                 e.HasMorePages = True 'リスト印刷時
                                 Exit Sub
                             End If
                         Else
-                            ' From here, bip and ベタ基礎印刷NO are equal again, because this path and
-                            ' the continue path both copy bip.
-                            bix = 1
-                            bip = bip + 1
-                            ma.mh.ベタ基礎印刷MMkai = bix
-                            ma.mh.ベタ基礎印刷NO = bip
+                            ' From here, BetaPrintSectionNo and ベタ基礎印刷NO are equal again, because this path and
+                            ' the continue path both copy BetaPrintSectionNo.
+                            BetaPrintSheetNo = 1
+                            BetaPrintSectionNo = BetaPrintSectionNo + 1
+                            ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
+                            ma.mh.ベタ基礎印刷NO = BetaPrintSectionNo
                         End If
                     Case 5
                         If tDefaultFonttS IsNot Nothing Then
@@ -1166,15 +1166,15 @@ On Error GoTo Label1
                             Checkベタ基礎基礎梁算定.Checked = False And _
                             Checkベタ基礎人通口算定.Checked = False Then
 
-                                ' Same end as Case 4 of the Kaidate 0 full sequence: bip 0, bjc 0,
+                                ' Same end as Case 4 of the Kaidate 0 full sequence: BetaPrintSectionNo 0, BetaPrintPageNo 0,
                                 ' ベタ基礎印刷頁 cleared, and no document switch.
-                                bip = 0 '印刷番号を設定
-                                bix = 1
-                                bjc = 0
+                                BetaPrintSectionNo = 0 '印刷番号を設定
+                                BetaPrintSheetNo = 1
+                                BetaPrintPageNo = 0
                                 biy = 0
-                                biz = 0
+                                PrintスラブRow = 0
                                 bja = 0
-                                bjb = 0
+                                Print人通口Row = 0
 
                                 ma.mh.ベタ基礎印刷NO = 1
                                 ma.mh.ベタ基礎印刷MMkai = 1
@@ -1183,20 +1183,20 @@ On Error GoTo Label1
                                 e.HasMorePages = False '１つ印刷時
                                 Exit Sub
                             Else
-                                bix = 1
-                                bip = bip + 1
-                                ma.mh.ベタ基礎印刷MMkai = bix
+                                BetaPrintSheetNo = 1
+                                BetaPrintSectionNo = BetaPrintSectionNo + 1
+                                ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
                                 ' From Case 5 on, ベタ基礎印刷NO is incremented on its own instead of
-                                ' copied from bip. It matches bip only if it matched on entry; for
-                                ' example, bip 5 with NO 5 becomes bip 6 with NO 6.
+                                ' copied from BetaPrintSectionNo. It matches BetaPrintSectionNo only if it matched on entry; for
+                                ' example, BetaPrintSectionNo 5 with NO 5 becomes BetaPrintSectionNo 6 with NO 6.
                                 ma.mh.ベタ基礎印刷NO = ma.mh.ベタ基礎印刷NO + 1
                                 e.HasMorePages = True 'リスト印刷時
                                 Exit Sub
                             End If
                         Else
-                            bix = 1
-                            bip = bip + 1
-                            ma.mh.ベタ基礎印刷MMkai = bix
+                            BetaPrintSheetNo = 1
+                            BetaPrintSectionNo = BetaPrintSectionNo + 1
+                            ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
                             ma.mh.ベタ基礎印刷NO = ma.mh.ベタ基礎印刷NO + 1
                         End If
                     Case 6
@@ -1216,13 +1216,13 @@ On Error GoTo Label1
                             Checkベタ基礎基礎梁算定.Checked = False And _
                             Checkベタ基礎人通口算定.Checked = False Then
 
-                                bip = 100 '印刷番号を設定
-                                bix = 1
-                                bjc = 1
+                                BetaPrintSectionNo = 100 '印刷番号を設定
+                                BetaPrintSheetNo = 1
+                                BetaPrintPageNo = 1
                                 biy = 0
-                                biz = 0
+                                PrintスラブRow = 0
                                 bja = 0
-                                bjb = 0
+                                Print人通口Row = 0
 
                                 ma.mh.ベタ基礎印刷NO = 1
                                 ma.mh.ベタ基礎印刷MMkai = 1
@@ -1231,17 +1231,17 @@ On Error GoTo Label1
                                 e.HasMorePages = False '１つ印刷時
                                 Exit Sub
                             Else
-                                bix = 1
-                                bip = bip + 1
-                                ma.mh.ベタ基礎印刷MMkai = bix
+                                BetaPrintSheetNo = 1
+                                BetaPrintSectionNo = BetaPrintSectionNo + 1
+                                ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
                                 ma.mh.ベタ基礎印刷NO = ma.mh.ベタ基礎印刷NO + 1
                                 e.HasMorePages = True 'リスト印刷時
                                 Exit Sub
                             End If
                         Else
-                            bix = 1
-                            bip = bip + 1
-                            ma.mh.ベタ基礎印刷MMkai = bix
+                            BetaPrintSheetNo = 1
+                            BetaPrintSectionNo = BetaPrintSectionNo + 1
+                            ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
                             ma.mh.ベタ基礎印刷NO = ma.mh.ベタ基礎印刷NO + 1
                         End If
                     Case 7
@@ -1258,13 +1258,13 @@ On Error GoTo Label1
                             Checkベタ基礎基礎梁算定.Checked = False And _
                             Checkベタ基礎人通口算定.Checked = False Then
 
-                                bip = 100 '印刷番号を設定
-                                bix = 1
-                                bjc = 1
+                                BetaPrintSectionNo = 100 '印刷番号を設定
+                                BetaPrintSheetNo = 1
+                                BetaPrintPageNo = 1
                                 biy = 0
-                                biz = 0
+                                PrintスラブRow = 0
                                 bja = 0
-                                bjb = 0
+                                Print人通口Row = 0
 
                                 ma.mh.ベタ基礎印刷NO = 1
                                 ma.mh.ベタ基礎印刷MMkai = 1
@@ -1273,17 +1273,17 @@ On Error GoTo Label1
                                 e.HasMorePages = False '１つ印刷時
                                 Exit Sub
                             Else
-                                bix = 1
-                                bip = bip + 1
-                                ma.mh.ベタ基礎印刷MMkai = bix
+                                BetaPrintSheetNo = 1
+                                BetaPrintSectionNo = BetaPrintSectionNo + 1
+                                ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
                                 ma.mh.ベタ基礎印刷NO = ma.mh.ベタ基礎印刷NO + 1
                                 e.HasMorePages = True 'リスト印刷時
                                 Exit Sub
                             End If
                         Else
-                            bix = 1
-                            bip = bip + 1
-                            ma.mh.ベタ基礎印刷MMkai = bix
+                            BetaPrintSheetNo = 1
+                            BetaPrintSectionNo = BetaPrintSectionNo + 1
+                            ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
                             ma.mh.ベタ基礎印刷NO = ma.mh.ベタ基礎印刷NO + 1
                         End If
                     Case 8
@@ -1296,21 +1296,21 @@ On Error GoTo Label1
                         If Checkベタ基礎基礎スラブ算定.Checked = True Then
                             Call Call_Cad(1017, e.Graphics)
                             Call tag()
-                            ' While bix is above 1, bip stays at 8 and the next call redraws the
+                            ' While BetaPrintSheetNo is above 1, BetaPrintSectionNo stays at 8 and the next call redraws the
                             ' slab case.
-                            If bix > 1 Then
+                            If BetaPrintSheetNo > 1 Then
                                 e.HasMorePages = True 'リスト印刷時
                                 Exit Sub
                             ElseIf Checkベタ基礎基礎梁算定.Checked = False And _
                             Checkベタ基礎人通口算定.Checked = False Then
 
-                                bip = 100 '印刷番号を設定
-                                bix = 1
-                                bjc = 1
+                                BetaPrintSectionNo = 100 '印刷番号を設定
+                                BetaPrintSheetNo = 1
+                                BetaPrintPageNo = 1
                                 biy = 0
-                                biz = 0
+                                PrintスラブRow = 0
                                 bja = 0
-                                bjb = 0
+                                Print人通口Row = 0
 
                                 ma.mh.ベタ基礎印刷NO = 1
                                 ma.mh.ベタ基礎印刷MMkai = 1
@@ -1318,17 +1318,17 @@ On Error GoTo Label1
                                 Me.PrintPreviewDialog1.Document = Me.PrintDocument2
                                 e.HasMorePages = False '１つ印刷時
                             Else
-                                bix = 1
-                                bip = bip + 1
-                                ma.mh.ベタ基礎印刷MMkai = bix
+                                BetaPrintSheetNo = 1
+                                BetaPrintSectionNo = BetaPrintSectionNo + 1
+                                ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
                                 ma.mh.ベタ基礎印刷NO = ma.mh.ベタ基礎印刷NO + 1
                                 e.HasMorePages = True 'リスト印刷時
                             End If
                             Exit Sub
                         Else
-                            bix = 1
-                            bip = bip + 1
-                            ma.mh.ベタ基礎印刷MMkai = bix
+                            BetaPrintSheetNo = 1
+                            BetaPrintSectionNo = BetaPrintSectionNo + 1
+                            ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
                             ma.mh.ベタ基礎印刷NO = ma.mh.ベタ基礎印刷NO + 1
                         End If
                     Case 9
@@ -1341,20 +1341,20 @@ On Error GoTo Label1
                         If Checkベタ基礎基礎梁算定.Checked = True Then
                             Call Call_Cad(1018, e.Graphics)
                             Call tag()
-                            ' While bix is above 1, bip stays at 9 and the next call redraws the
+                            ' While BetaPrintSheetNo is above 1, BetaPrintSectionNo stays at 9 and the next call redraws the
                             ' beam case.
-                            If bix > 1 Then
+                            If BetaPrintSheetNo > 1 Then
                                 e.HasMorePages = True 'リスト印刷時
                                 Exit Sub
                             ElseIf Checkベタ基礎人通口算定.Checked = False Then
 
-                                bip = 100 '印刷番号を設定
-                                bix = 1
-                                bjc = 1
+                                BetaPrintSectionNo = 100 '印刷番号を設定
+                                BetaPrintSheetNo = 1
+                                BetaPrintPageNo = 1
                                 biy = 0
-                                biz = 0
+                                PrintスラブRow = 0
                                 bja = 0
-                                bjb = 0
+                                Print人通口Row = 0
 
                                 ma.mh.ベタ基礎印刷NO = 1
                                 ma.mh.ベタ基礎印刷MMkai = 1
@@ -1362,32 +1362,32 @@ On Error GoTo Label1
 
 
                             Else
-                                bix = 1
-                                bip = bip + 1
-                                ma.mh.ベタ基礎印刷MMkai = bix
+                                BetaPrintSheetNo = 1
+                                BetaPrintSectionNo = BetaPrintSectionNo + 1
+                                ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
                                 ma.mh.ベタ基礎印刷NO = ma.mh.ベタ基礎印刷NO + 1
                                 e.HasMorePages = True 'リスト印刷時
                             End If
                             Exit Sub
                         Else
-                            bix = 1
-                            bip = bip + 1
-                            ma.mh.ベタ基礎印刷MMkai = bix
+                            BetaPrintSheetNo = 1
+                            BetaPrintSectionNo = BetaPrintSectionNo + 1
+                            ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
                             ma.mh.ベタ基礎印刷NO = ma.mh.ベタ基礎印刷NO + 1
                         End If
                     Case 10
                         If Checkベタ基礎人通口算定.Checked = True Then
                             改ページ2(e.Graphics)
                             ' The access-opening page is the last section of this sequence, so the
-                            ' report ends as soon as bix is 1.
-                            If bix = 1 Then
-                                bip = 100 '印刷番号を設定
-                                bix = 1
-                                bjc = 1
+                            ' report ends as soon as BetaPrintSheetNo is 1.
+                            If BetaPrintSheetNo = 1 Then
+                                BetaPrintSectionNo = 100 '印刷番号を設定
+                                BetaPrintSheetNo = 1
+                                BetaPrintPageNo = 1
                                 biy = 0
-                                biz = 0
+                                PrintスラブRow = 0
                                 bja = 0
-                                bjb = 0
+                                Print人通口Row = 0
 
                                 ma.mh.ベタ基礎印刷NO = 1
                                 ma.mh.ベタ基礎印刷MMkai = 1
@@ -1398,13 +1398,13 @@ On Error GoTo Label1
                                 Exit Sub
                             End If
                         Else
-                            bip = 100 '印刷番号を設定
-                            bix = 1
-                            bjc = 1
+                            BetaPrintSectionNo = 100 '印刷番号を設定
+                            BetaPrintSheetNo = 1
+                            BetaPrintPageNo = 1
                             biy = 0
-                            biz = 0
+                            PrintスラブRow = 0
                             bja = 0
-                            bjb = 0
+                            Print人通口Row = 0
 
                             ma.mh.ベタ基礎印刷NO = 1
                             ma.mh.ベタ基礎印刷MMkai = 1
@@ -1415,7 +1415,7 @@ On Error GoTo Label1
             Else
                 ' The short sequence for Kaidate 1 uses the same case numbers and routines as the
                 ' short sequence for Kaidate 0.
-                Select Case bip
+                Select Case BetaPrintSectionNo
 
                     Case 0
                         If tDefaultFonttS IsNot Nothing Then
@@ -1435,13 +1435,13 @@ On Error GoTo Label1
                                 Checkベタ基礎基礎梁算定.Checked = False And _
                                 Checkベタ基礎人通口算定.Checked = False Then
 
-                                bip = 100 '印刷番号を設定
-                                bix = 1
-                                bjc = 1
+                                BetaPrintSectionNo = 100 '印刷番号を設定
+                                BetaPrintSheetNo = 1
+                                BetaPrintPageNo = 1
                                 biy = 0
-                                biz = 0
+                                PrintスラブRow = 0
                                 bja = 0
-                                bjb = 0
+                                Print人通口Row = 0
 
                                 ma.mh.ベタ基礎印刷NO = 1
                                 ma.mh.ベタ基礎印刷MMkai = 1
@@ -1453,21 +1453,21 @@ On Error GoTo Label1
                                 e.HasMorePages = False '１つ印刷時
                                 Exit Sub
                             Else
-                                ' bip goes straight to 2, so the empty Case 1 is not reached from
+                                ' BetaPrintSectionNo goes straight to 2, so the empty Case 1 is not reached from
                                 ' the cover.
-                                bip = 2
+                                BetaPrintSectionNo = 2
                                 ma.mh.ベタ基礎印刷NO = 2
                                 ma.mh.ベタ基礎印刷MMkai = 1
                                 e.HasMorePages = True 'リスト印刷時
                                 Exit Sub
                             End If
                         Else
-                            bip = 2
+                            BetaPrintSectionNo = 2
                             ma.mh.ベタ基礎印刷NO = 2
                             ma.mh.ベタ基礎印刷MMkai = 1
                         End If
 
-                    ' This case has no code. A call with bip 1 draws nothing and leaves the
+                    ' This case has no code. A call with BetaPrintSectionNo 1 draws nothing and leaves the
                     ' counters as they are.
                     Case 1
                     Case 2
@@ -1488,13 +1488,13 @@ On Error GoTo Label1
      Me.Checkベタ基礎基礎梁算定.Checked = False And _
                         Me.Checkベタ基礎人通口算定.Checked = False Then
 
-                                bip = 100 '印刷番号を設定
-                                bix = 1
-                                bjc = 1
+                                BetaPrintSectionNo = 100 '印刷番号を設定
+                                BetaPrintSheetNo = 1
+                                BetaPrintPageNo = 1
                                 biy = 0
-                                biz = 0
+                                PrintスラブRow = 0
                                 bja = 0
-                                bjb = 0
+                                Print人通口Row = 0
 
                                 ma.mh.ベタ基礎印刷NO = 1
                                 ma.mh.ベタ基礎印刷MMkai = 1
@@ -1506,14 +1506,14 @@ On Error GoTo Label1
                                 e.HasMorePages = False '１つ印刷時
                                 Exit Sub
                             Else
-                                bip = 3
+                                BetaPrintSectionNo = 3
                                 ma.mh.ベタ基礎印刷NO = 3
                                 ma.mh.ベタ基礎印刷MMkai = 1
                                 e.HasMorePages = True 'リスト印刷時
                                 Exit Sub
                             End If
                         Else
-                            bip = 3
+                            BetaPrintSectionNo = 3
                             ma.mh.ベタ基礎印刷NO = 3
                             ma.mh.ベタ基礎印刷MMkai = 1
                         End If
@@ -1533,13 +1533,13 @@ On Error GoTo Label1
          Checkベタ基礎基礎梁算定.Checked = False And _
          Checkベタ基礎人通口算定.Checked = False Then
 
-                                bip = 100 '印刷番号を設定
-                                bix = 1
-                                bjc = 1
+                                BetaPrintSectionNo = 100 '印刷番号を設定
+                                BetaPrintSheetNo = 1
+                                BetaPrintPageNo = 1
                                 biy = 0
-                                biz = 0
+                                PrintスラブRow = 0
                                 bja = 0
-                                bjb = 0
+                                Print人通口Row = 0
 
                                 ma.mh.ベタ基礎印刷NO = 1
                                 ma.mh.ベタ基礎印刷MMkai = 1
@@ -1551,7 +1551,7 @@ On Error GoTo Label1
                                 e.HasMorePages = False '１つ印刷時
                                 Exit Sub
                             Else
-                                bip = 4
+                                BetaPrintSectionNo = 4
                                 ma.mh.ベタ基礎印刷NO = 4
                                 ma.mh.ベタ基礎印刷MMkai = 1
                                 e.HasMorePages = True 'リスト印刷時
@@ -1559,7 +1559,7 @@ On Error GoTo Label1
                             End If
 
                         Else
-                            bip = 4
+                            BetaPrintSectionNo = 4
                             ma.mh.ベタ基礎印刷NO = 4
                             ma.mh.ベタ基礎印刷MMkai = 1
                         End If
@@ -1580,13 +1580,13 @@ On Error GoTo Label1
                             Checkベタ基礎基礎梁算定.Checked = False And _
                             Checkベタ基礎人通口算定.Checked = False Then
 
-                                bip = 100 '印刷番号を設定
-                                bix = 1
-                                bjc = 1
+                                BetaPrintSectionNo = 100 '印刷番号を設定
+                                BetaPrintSheetNo = 1
+                                BetaPrintPageNo = 1
                                 biy = 0
-                                biz = 0
+                                PrintスラブRow = 0
                                 bja = 0
-                                bjb = 0
+                                Print人通口Row = 0
 
                                 ma.mh.ベタ基礎印刷NO = 1
                                 ma.mh.ベタ基礎印刷MMkai = 1
@@ -1598,14 +1598,14 @@ On Error GoTo Label1
                                 e.HasMorePages = False '１つ印刷時
                                 Exit Sub
                             Else
-                                bip = 5
+                                BetaPrintSectionNo = 5
                                 ma.mh.ベタ基礎印刷NO = 5
                                 ma.mh.ベタ基礎印刷MMkai = 1
                                 e.HasMorePages = True 'リスト印刷時
                                 Exit Sub
                             End If
                         Else
-                            bip = 5
+                            BetaPrintSectionNo = 5
                             ma.mh.ベタ基礎印刷NO = 5
                             ma.mh.ベタ基礎印刷MMkai = 1
                         End If
@@ -1625,13 +1625,13 @@ On Error GoTo Label1
                             Checkベタ基礎基礎梁算定.Checked = False And _
                             Checkベタ基礎人通口算定.Checked = False Then
 
-                                bip = 100 '印刷番号を設定
-                                bix = 1
-                                bjc = 1
+                                BetaPrintSectionNo = 100 '印刷番号を設定
+                                BetaPrintSheetNo = 1
+                                BetaPrintPageNo = 1
                                 biy = 0
-                                biz = 0
+                                PrintスラブRow = 0
                                 bja = 0
-                                bjb = 0
+                                Print人通口Row = 0
 
                                 ma.mh.ベタ基礎印刷NO = 1
                                 ma.mh.ベタ基礎印刷MMkai = 1
@@ -1643,14 +1643,14 @@ On Error GoTo Label1
                                 e.HasMorePages = False '１つ印刷時
                                 Exit Sub
                             Else
-                                bip = 6
+                                BetaPrintSectionNo = 6
                                 ma.mh.ベタ基礎印刷NO = 6
                                 ma.mh.ベタ基礎印刷MMkai = 1
                                 e.HasMorePages = True 'リスト印刷時
                                 Exit Sub
                             End If
                         Else
-                            bip = 6
+                            BetaPrintSectionNo = 6
                             ma.mh.ベタ基礎印刷NO = 6
                             ma.mh.ベタ基礎印刷MMkai = 1
                         End If
@@ -1669,13 +1669,13 @@ On Error GoTo Label1
                             Checkベタ基礎基礎梁算定.Checked = False And _
                             Checkベタ基礎人通口算定.Checked = False Then
 
-                                bip = 100 '印刷番号を設定
-                                bix = 1
-                                bjc = 1
+                                BetaPrintSectionNo = 100 '印刷番号を設定
+                                BetaPrintSheetNo = 1
+                                BetaPrintPageNo = 1
                                 biy = 0
-                                biz = 0
+                                PrintスラブRow = 0
                                 bja = 0
-                                bjb = 0
+                                Print人通口Row = 0
 
                                 ma.mh.ベタ基礎印刷NO = 1
                                 ma.mh.ベタ基礎印刷MMkai = 1
@@ -1687,7 +1687,7 @@ On Error GoTo Label1
                                 e.HasMorePages = False '１つ印刷時
                                 Exit Sub
                             Else
-                                bip = 7
+                                BetaPrintSectionNo = 7
                                 ma.mh.ベタ基礎印刷NO = 7
                                 ma.mh.ベタ基礎印刷MMkai = 1
                                 e.HasMorePages = True 'リスト印刷時
@@ -1695,7 +1695,7 @@ On Error GoTo Label1
                             End If
                         Else
 
-                            bip = 7
+                            BetaPrintSectionNo = 7
                             ma.mh.ベタ基礎印刷NO = 7
                             ma.mh.ベタ基礎印刷MMkai = 1
                         End If
@@ -1709,7 +1709,7 @@ On Error GoTo Label1
                         If Checkベタ基礎基礎スラブ算定.Checked = True Then
                             Call Call_Cad(1017, e.Graphics)
                             Call tag()
-                            If bix > 1 Then
+                            If BetaPrintSheetNo > 1 Then
                                 e.HasMorePages = True 'リスト印刷時
                                 Exit Sub
                             End If
@@ -1717,13 +1717,13 @@ On Error GoTo Label1
                             If Checkベタ基礎基礎梁算定.Checked = False And _
                             Checkベタ基礎人通口算定.Checked = False Then
 
-                                bip = 100 '印刷番号を設定
-                                bix = 1
-                                bjc = 1
+                                BetaPrintSectionNo = 100 '印刷番号を設定
+                                BetaPrintSheetNo = 1
+                                BetaPrintPageNo = 1
                                 biy = 0
-                                biz = 0
+                                PrintスラブRow = 0
                                 bja = 0
-                                bjb = 0
+                                Print人通口Row = 0
 
                                 ma.mh.ベタ基礎印刷NO = 1
                                 ma.mh.ベタ基礎印刷MMkai = 1
@@ -1733,14 +1733,14 @@ On Error GoTo Label1
 
                                 e.HasMorePages = False '１つ印刷時
                             Else
-                                bip = 8
+                                BetaPrintSectionNo = 8
                                 ma.mh.ベタ基礎印刷NO = 8
                                 ma.mh.ベタ基礎印刷MMkai = 1
                                 e.HasMorePages = True 'リスト印刷時
                             End If
                             Exit Sub
                         Else
-                            bip = 8
+                            BetaPrintSectionNo = 8
                             ma.mh.ベタ基礎印刷NO = 8
                             ma.mh.ベタ基礎印刷MMkai = 1
                         End If
@@ -1754,19 +1754,19 @@ On Error GoTo Label1
                         If Checkベタ基礎基礎梁算定.Checked = True Then
                             Call Call_Cad(1018, e.Graphics)
                             Call tag()
-                            If bix > 1 Then
+                            If BetaPrintSheetNo > 1 Then
                                 e.HasMorePages = True 'リスト印刷時
                                 Exit Sub
                             End If
 
                             If Checkベタ基礎人通口算定.Checked = False Then
-                                bip = 100 '印刷番号を設定
-                                bix = 1
-                                bjc = 1
+                                BetaPrintSectionNo = 100 '印刷番号を設定
+                                BetaPrintSheetNo = 1
+                                BetaPrintPageNo = 1
                                 biy = 0
-                                biz = 0
+                                PrintスラブRow = 0
                                 bja = 0
-                                bjb = 0
+                                Print人通口Row = 0
 
                                 ma.mh.ベタ基礎印刷NO = 1
                                 ma.mh.ベタ基礎印刷MMkai = 1
@@ -1774,14 +1774,14 @@ On Error GoTo Label1
                                 e.HasMorePages = False '１つ印刷時
 
                             Else
-                                bip = 9
+                                BetaPrintSectionNo = 9
                                 ma.mh.ベタ基礎印刷NO = 9
                                 ma.mh.ベタ基礎印刷MMkai = 1
                                 e.HasMorePages = True 'リスト印刷時
                             End If
                             Exit Sub
                         Else
-                            bip = 9
+                            BetaPrintSectionNo = 9
                             ma.mh.ベタ基礎印刷NO = 9
                             ma.mh.ベタ基礎印刷MMkai = 1
                             ' Here the skip path sets HasMorePages to True. The matching skip path
@@ -1791,32 +1791,32 @@ On Error GoTo Label1
                     Case 9
                         If Checkベタ基礎人通口算定.Checked = True Then
                             改ページ2(e.Graphics)
-                            If bix = 1 Then
-                                bip = 100 '印刷番号を設定
-                                bix = 1
-                                bjc = 1
+                            If BetaPrintSheetNo = 1 Then
+                                BetaPrintSectionNo = 100 '印刷番号を設定
+                                BetaPrintSheetNo = 1
+                                BetaPrintPageNo = 1
                                 biy = 0
-                                biz = 0
+                                PrintスラブRow = 0
                                 bja = 0
-                                bjb = 0
+                                Print人通口Row = 0
 
                                 ma.mh.ベタ基礎印刷NO = 1
                                 ma.mh.ベタ基礎印刷MMkai = 1
                                 e.HasMorePages = False '１つ印刷時
                                 Exit Sub
                             Else
-                                ' With bix above 1, bip stays at 9. This call then leaves through
+                                ' With BetaPrintSheetNo above 1, BetaPrintSectionNo stays at 9. This call then leaves through
                                 ' the Exit Sub below the Select.
                                 e.HasMorePages = True 'リスト印刷時
                             End If
                         Else
-                            bip = 100 '印刷番号を設定
-                            bix = 1
-                            bjc = 1
+                            BetaPrintSectionNo = 100 '印刷番号を設定
+                            BetaPrintSheetNo = 1
+                            BetaPrintPageNo = 1
                             biy = 0
-                            biz = 0
+                            PrintスラブRow = 0
                             bja = 0
-                            bjb = 0
+                            Print人通口Row = 0
 
                             ma.mh.ベタ基礎印刷NO = 1
                             ma.mh.ベタ基礎印刷MMkai = 1
@@ -1827,13 +1827,13 @@ On Error GoTo Label1
             End If
         End If
 
-        ' Reached after a case that only moved bip without drawing, or after a Select that matched
+        ' Reached after a case that only moved BetaPrintSectionNo without drawing, or after a Select that matched
         ' no Case. This keeps the error message from showing.
         Exit Sub
 
 Label1:
 
-        ' The message text and caption come from ma.ml. No counter is reset here, so bip and bix
+        ' The message text and caption come from ma.ml. No counter is reset here, so BetaPrintSectionNo and BetaPrintSheetNo
         ' keep the values they had when the error happened.
         MessageBox.Show(ma.ml.ΜΑ, ma.ml.prh, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
@@ -1843,7 +1843,7 @@ Label1:
     ''' Draws the section that code names on the page being printed: 1013 shear (the same routine
     ''' the short sequence calls), 1015 horizontal load (the load sheet), 1017 slab, 1018 beam.
     ''' 1016 (ground pressure) has no page routine in these files and draws nothing. The slab page
-    ''' sets bix above 1 while rows remain.
+    ''' sets BetaPrintSheetNo above 1 while rows remain.
     ''' </summary>
     Private Sub Call_Cad(ByVal code As Integer, ByVal g As Graphics)
         Select Case code

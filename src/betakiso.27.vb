@@ -2,9 +2,9 @@ Partial Public Class betakiso
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Draws one report page in millimetres and disposes g at the end. Each call reads rows of bib
-    ''' starting at biz, two beams per table block and at most three blocks per page. Before
-    ''' returning it sets biz and bix for the next call, and it always advances the shared page
+    ''' Draws one report page in millimetres and disposes g at the end. Each call reads rows of PrintスラブList
+    ''' starting at PrintスラブRow, two beams per table block and at most three blocks per page. Before
+    ''' returning it sets PrintスラブRow and BetaPrintSheetNo for the next call, and it always advances the shared page
     ''' counter.
     ''' </summary>
     Private Sub DrawBetaKisoPage(ByVal g As System.Drawing.Graphics)
@@ -40,20 +40,20 @@ Partial Public Class betakiso
         ' back from Komoku(0).
         ma.mh.Komoku(0) = My.Forms.maincad.Text工事名称.Text
 
-        ' Page origin in millimetres. Without biq it is fixed at (15, 10). With biq, values of bir
-        ' and bis from 0 to 5 give x0 = 20 − bir and y0 = 16 − bis, so bir = 3 and bis = 2 give
+        ' Page origin in millimetres. Without PrintMarginsSet it is fixed at (15, 10). With PrintMarginsSet, values of PrintableXmm
+        ' and PrintableYmm from 0 to 5 give x0 = 20 − PrintableXmm and y0 = 16 − PrintableYmm, so PrintableXmm = 3 and PrintableYmm = 2 give
         ' (17, 14). Values above 5 fall back to (15, 11), the same as 5. Everything below is
         ' placed relative to x0 and y0, except the stamp's horizontal centre.
-        If Not biq Then
+        If Not PrintMarginsSet Then
             x0 = 15 : y0 = 10
         Else
-            If bir <= 5 Then
-                x0 = 20 - bir
+            If PrintableXmm <= 5 Then
+                x0 = 20 - PrintableXmm
             Else
                 x0 = 15
             End If
-            If bis <= 5 Then
-                y0 = 16 - bis
+            If PrintableYmm <= 5 Then
+                y0 = 16 - PrintableYmm
             Else
                 y0 = 11
             End If
@@ -87,10 +87,10 @@ Partial Public Class betakiso
         ' The counter is read, incremented and stored back on every call, even when the number is
         ' hidden. This keeps numbering in step with the pages actually printed, and the next call
         ' continues from the stored value.
-        bjc = ma.mh.ベタ基礎印刷頁 : bjc += 1 : ma.mh.ベタ基礎印刷頁 = bjc
+        BetaPrintPageNo = ma.mh.ベタ基礎印刷頁 : BetaPrintPageNo += 1 : ma.mh.ベタ基礎印刷頁 = BetaPrintPageNo
         If ma.mh.ベタ基礎印刷頁有 Then
             fnt = New Font(ma.mh.InsatuFont, 10.5, FontStyle.Regular)
-            txt = ma.ml.nsy & bjc & ma.ml.nsz
+            txt = ma.ml.nsy & BetaPrintPageNo & ma.ml.nsz
             sz = g.MeasureString(txt, fnt, 1000, sf)
             ' The page number is centred on the table axis x0 + 90, with its bottom edge at y0 +
             ' 275.
@@ -111,13 +111,13 @@ Partial Public Class betakiso
         ' same offsets plus 72, giving 117, 126, 135, 153, 162 and 171.
         fnt = New Font(ma.ml.ntc, 9, FontStyle.Regular)
         y = y0 + 8
-        ' Each pass draws one block for beams biz and biz + 1. Second-beam text is drawn only when
+        ' Each pass draws one block for beams PrintスラブRow and PrintスラブRow + 1. Second-beam text is drawn only when
         ' hasPair is set, but the grid lines are always drawn, so a lone beam leaves empty cells
         ' on the right.
         Do
-            If bib(biz, 8) = ma.ml.mxc Then hasSlab = True Else hasSlab = False
-            ' A second beam counts as present only when row biz + 1 has a name in column 0.
-            If bib(biz + 1, 0) <> "" Then hasPair = True Else hasPair = False
+            If PrintスラブList(PrintスラブRow, 8) = ma.ml.mxc Then hasSlab = True Else hasSlab = False
+            ' A second beam counts as present only when row PrintスラブRow + 1 has a name in column 0.
+            If PrintスラブList(PrintスラブRow + 1, 0) <> "" Then hasPair = True Else hasPair = False
 
             yTop = y
             linePen.Width = 0.3
@@ -129,11 +129,11 @@ Partial Public Class betakiso
             sz = g.MeasureString(txt, fnt, 1000, sf)
             tx = x0 + 3 : ty = y - (sz.Height / 2)
             g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-            txt = bib(biz, 0)
+            txt = PrintスラブList(PrintスラブRow, 0)
             sz = g.MeasureString(txt, fnt, 1000, sf)
             tx = x0 + 41 : ty = y - (sz.Height / 2)
             g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-            txt = bib(biz, 4)
+            txt = PrintスラブList(PrintスラブRow, 4)
             sz = g.MeasureString(txt, fnt, 1000, sf)
             ' Text is placed with its vertical centre on y, so a one-line row is 5 mm: 2.5 down to
             ' the centre and 2.5 to the next rule. In a two-line cell the second line sits 3.5 mm
@@ -144,30 +144,30 @@ Partial Public Class betakiso
             fnt = New Font(ma.ml.ntc, 7, FontStyle.Regular)
             ' Column 1 is shown wrapped in Σи and Σй, and column 2 is shown after ste. The note
             ' section searches these same two columns for marker values.
-            txt = ma.ml.Σи & Trim(bib(biz, 1)) & ma.ml.Σй
+            txt = ma.ml.Σи & Trim(PrintスラブList(PrintスラブRow, 1)) & ma.ml.Σй
             sz = g.MeasureString(txt, fnt, 1000, sf)
             tx = x0 + 88 : ty = y - (sz.Height / 2)
             g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-            txt = ma.ml.ste & Trim(bib(biz, 2))
+            txt = ma.ml.ste & Trim(PrintスラブList(PrintスラブRow, 2))
             sz = g.MeasureString(txt, fnt, 1000, sf)
             tx = x0 + 88 : ty = y + 3.5 - (sz.Height / 2)
             g.DrawString(txt, fnt, Brushes.Black, tx, ty)
             fnt = New Font(ma.ml.ntc, 9, FontStyle.Regular)
             If hasPair Then
-                txt = bib(biz + 1, 0)
+                txt = PrintスラブList(PrintスラブRow + 1, 0)
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = x0 + 113 : ty = y - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-                txt = bib(biz + 1, 4)
+                txt = PrintスラブList(PrintスラブRow + 1, 4)
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = x0 + 113 : ty = y + 3.5 - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
                 fnt = New Font(ma.ml.ntc, 7, FontStyle.Regular)
-                txt = ma.ml.Σи & Trim(bib(biz + 1, 1)) & ma.ml.Σй
+                txt = ma.ml.Σи & Trim(PrintスラブList(PrintスラブRow + 1, 1)) & ma.ml.Σй
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = x0 + 160 : ty = y - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-                txt = ma.ml.ste & Trim(bib(biz + 1, 2))
+                txt = ma.ml.ste & Trim(PrintスラブList(PrintスラブRow + 1, 2))
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = x0 + 160 : ty = y + 3.5 - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
@@ -259,20 +259,20 @@ Partial Public Class betakiso
             sz = g.MeasureString(txt, fnt, 1000, sf)
             tx = x0 + 3 : ty = y - (sz.Height / 2)
             g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-            txt = Format(Val(bib(biz, 5)), ma.ml.җ)
+            txt = Format(Val(PrintスラブList(PrintスラブRow, 5)), ma.ml.җ)
             sz = g.MeasureString(txt, fnt, 1000, sf)
             tx = (x0 + 54) - (sz.Width / 2) : ty = y - (sz.Height / 2)
             g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-            txt = Format(Val(bib(biz, 6)), ma.ml.җ)
+            txt = Format(Val(PrintスラブList(PrintスラブRow, 6)), ma.ml.җ)
             sz = g.MeasureString(txt, fnt, 1000, sf)
             tx = (x0 + 90) - (sz.Width / 2) : ty = y - (sz.Height / 2)
             g.DrawString(txt, fnt, Brushes.Black, tx, ty)
             If hasPair Then
-                txt = Format(Val(bib(biz + 1, 5)), ma.ml.җ)
+                txt = Format(Val(PrintスラブList(PrintスラブRow + 1, 5)), ma.ml.җ)
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = (x0 + 126) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-                txt = Format(Val(bib(biz + 1, 6)), ma.ml.җ)
+                txt = Format(Val(PrintスラブList(PrintスラブRow + 1, 6)), ma.ml.җ)
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = (x0 + 162) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
@@ -294,12 +294,12 @@ Partial Public Class betakiso
             sz = g.MeasureString(txt, fnt, 1000, sf)
             tx = x0 + 15 : ty = y - (sz.Height / 2)
             g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-            txt = bib(biz, 7)
+            txt = PrintスラブList(PrintスラブRow, 7)
             sz = g.MeasureString(txt, fnt, 1000, sf)
             tx = (x0 + 54) - (sz.Width / 2) : ty = y - (sz.Height / 2)
             g.DrawString(txt, fnt, Brushes.Black, tx, ty)
             If hasPair Then
-                txt = bib(biz + 1, 7)
+                txt = PrintスラブList(PrintスラブRow + 1, 7)
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = (x0 + 126) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
@@ -319,68 +319,68 @@ Partial Public Class betakiso
             sz = g.MeasureString(txt, fnt, 1000, sf)
             tx = x0 + 15 : ty = y + 3.5 - (sz.Height / 2)
             g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-            txt = Format(Val(bib(biz, 16)), ma.ml.kfa)
+            txt = Format(Val(PrintスラブList(PrintスラブRow, 16)), ma.ml.kfa)
             sz = g.MeasureString(txt, fnt, 1000, sf)
             tx = (x0 + 45) - (sz.Width / 2) : ty = y - (sz.Height / 2)
             g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-            txt = Format(Val(bib(biz, 17)), ma.ml.kfa)
+            txt = Format(Val(PrintスラブList(PrintスラブRow, 17)), ma.ml.kfa)
             sz = g.MeasureString(txt, fnt, 1000, sf)
             tx = (x0 + 45) - (sz.Width / 2) : ty = y + 3.5 - (sz.Height / 2)
             g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-            txt = Format(Val(bib(biz, 18)), ma.ml.kfa)
+            txt = Format(Val(PrintスラブList(PrintスラブRow, 18)), ma.ml.kfa)
             sz = g.MeasureString(txt, fnt, 1000, sf)
             tx = (x0 + 63) - (sz.Width / 2) : ty = y - (sz.Height / 2)
             g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-            txt = Format(Val(bib(biz, 19)), ma.ml.kfa)
+            txt = Format(Val(PrintスラブList(PrintスラブRow, 19)), ma.ml.kfa)
             sz = g.MeasureString(txt, fnt, 1000, sf)
             tx = (x0 + 63) - (sz.Width / 2) : ty = y + 3.5 - (sz.Height / 2)
             g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-            txt = Format(Val(bib(biz, 20)), ma.ml.kfa)
+            txt = Format(Val(PrintスラブList(PrintスラブRow, 20)), ma.ml.kfa)
             sz = g.MeasureString(txt, fnt, 1000, sf)
             tx = (x0 + 81) - (sz.Width / 2) : ty = y - (sz.Height / 2)
             g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-            txt = Format(Val(bib(biz, 21)), ma.ml.kfa)
+            txt = Format(Val(PrintスラブList(PrintスラブRow, 21)), ma.ml.kfa)
             sz = g.MeasureString(txt, fnt, 1000, sf)
             tx = (x0 + 81) - (sz.Width / 2) : ty = y + 3.5 - (sz.Height / 2)
             g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-            txt = Format(Val(bib(biz, 22)), ma.ml.kfa)
+            txt = Format(Val(PrintスラブList(PrintスラブRow, 22)), ma.ml.kfa)
             sz = g.MeasureString(txt, fnt, 1000, sf)
             tx = (x0 + 99) - (sz.Width / 2) : ty = y - (sz.Height / 2)
             g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-            txt = Format(Val(bib(biz, 23)), ma.ml.kfa)
+            txt = Format(Val(PrintスラブList(PrintスラブRow, 23)), ma.ml.kfa)
             sz = g.MeasureString(txt, fnt, 1000, sf)
             tx = (x0 + 99) - (sz.Width / 2) : ty = y + 3.5 - (sz.Height / 2)
             g.DrawString(txt, fnt, Brushes.Black, tx, ty)
             If hasPair Then
-                txt = Format(Val(bib(biz + 1, 16)), ma.ml.kfa)
+                txt = Format(Val(PrintスラブList(PrintスラブRow + 1, 16)), ma.ml.kfa)
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = (x0 + 117) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-                txt = Format(Val(bib(biz + 1, 17)), ma.ml.kfa)
+                txt = Format(Val(PrintスラブList(PrintスラブRow + 1, 17)), ma.ml.kfa)
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = (x0 + 117) - (sz.Width / 2) : ty = y + 3.5 - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-                txt = Format(Val(bib(biz + 1, 18)), ma.ml.kfa)
+                txt = Format(Val(PrintスラブList(PrintスラブRow + 1, 18)), ma.ml.kfa)
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = (x0 + 135) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-                txt = Format(Val(bib(biz + 1, 19)), ma.ml.kfa)
+                txt = Format(Val(PrintスラブList(PrintスラブRow + 1, 19)), ma.ml.kfa)
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = (x0 + 135) - (sz.Width / 2) : ty = y + 3.5 - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-                txt = Format(Val(bib(biz + 1, 20)), ma.ml.kfa)
+                txt = Format(Val(PrintスラブList(PrintスラブRow + 1, 20)), ma.ml.kfa)
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = (x0 + 153) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-                txt = Format(Val(bib(biz + 1, 21)), ma.ml.kfa)
+                txt = Format(Val(PrintスラブList(PrintスラブRow + 1, 21)), ma.ml.kfa)
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = (x0 + 153) - (sz.Width / 2) : ty = y + 3.5 - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-                txt = Format(Val(bib(biz + 1, 22)), ma.ml.kfa)
+                txt = Format(Val(PrintスラブList(PrintスラブRow + 1, 22)), ma.ml.kfa)
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = (x0 + 171) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-                txt = Format(Val(bib(biz + 1, 23)), ma.ml.kfa)
+                txt = Format(Val(PrintスラブList(PrintスラブRow + 1, 23)), ma.ml.kfa)
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = (x0 + 171) - (sz.Width / 2) : ty = y + 3.5 - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
@@ -407,24 +407,24 @@ Partial Public Class betakiso
             ' when 1.5 × column 24 ≥ column 33, and in the slab row when it is less. With 10 and
             ' 14 it appears here (15 ≥ 14). With 10 and 16 it moves to the slab row, which draws
             ' it only for a beam whose slab flag is set.
-            If Val(bib(biz, 24)) * 1.5 >= Val(bib(biz, 33)) Then
+            If Val(PrintスラブList(PrintスラブRow, 24)) * 1.5 >= Val(PrintスラブList(PrintスラブRow, 33)) Then
                 txt = ma.ml.lux
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = x0 + 37 : ty = y - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
             End If
-            txt = Format(Val(bib(biz, 24)), ma.ml.kfa)
+            txt = Format(Val(PrintスラブList(PrintスラブRow, 24)), ma.ml.kfa)
             sz = g.MeasureString(txt, fnt, 1000, sf)
             tx = (x0 + 54) - (sz.Width / 2) : ty = y - (sz.Height / 2)
             g.DrawString(txt, fnt, Brushes.Black, tx, ty)
             If hasPair Then
-                If Val(bib(biz + 1, 24)) * 1.5 >= Val(bib(biz + 1, 33)) Then
+                If Val(PrintスラブList(PrintスラブRow + 1, 24)) * 1.5 >= Val(PrintスラブList(PrintスラブRow + 1, 33)) Then
                     txt = ma.ml.lux
                     sz = g.MeasureString(txt, fnt, 1000, sf)
                     tx = x0 + 109 : ty = y - (sz.Height / 2)
                     g.DrawString(txt, fnt, Brushes.Black, tx, ty)
                 End If
-                txt = Format(Val(bib(biz + 1, 24)), ma.ml.kfa)
+                txt = Format(Val(PrintスラブList(PrintスラブRow + 1, 24)), ma.ml.kfa)
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = (x0 + 126) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
@@ -437,14 +437,14 @@ Partial Public Class betakiso
             ' Otherwise four values fill 36–108 and the rule runs to 108. The right beam follows
             ' the same rule at 108–144 or 108–180.
             g.DrawLine(linePen, x0 + 12, y, x0 + 36, y)
-            If bib(biz, 57) = ma.ml.mxc Then
+            If PrintスラブList(PrintスラブRow, 57) = ma.ml.mxc Then
                 g.DrawLine(linePen, x0 + 36, y, x0 + 72, y)
             Else
                 g.DrawLine(linePen, x0 + 36, y, x0 + 108, y)
             End If
             ' This test runs without hasPair, so the right-hand sub-rule is drawn in every block,
             ' including one with no second beam.
-            If bib(biz + 1, 57) = ma.ml.mxc Then
+            If PrintスラブList(PrintスラブRow + 1, 57) = ma.ml.mxc Then
                 g.DrawLine(linePen, x0 + 108, y, x0 + 144, y)
             Else
                 g.DrawLine(linePen, x0 + 108, y, x0 + 180, y)
@@ -454,71 +454,71 @@ Partial Public Class betakiso
             sz = g.MeasureString(txt, fnt, 1000, sf)
             tx = x0 + 15 : ty = y - (sz.Height / 2)
             g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-            If bib(biz, 57) = ma.ml.mxc Then
-                txt = Format(Val(bib(biz, 26)), ma.ml.kfa)
+            If PrintスラブList(PrintスラブRow, 57) = ma.ml.mxc Then
+                txt = Format(Val(PrintスラブList(PrintスラブRow, 26)), ma.ml.kfa)
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = (x0 + 54) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
             Else
                 ' Column 3 selects the layout. Ι prints Τµ alone without column 12, and τ leaves
                 ' the +81 cell empty. Any other value fills all four cells.
-                If bib(biz, 3) = ma.ml.Ι Then
+                If PrintスラブList(PrintスラブRow, 3) = ma.ml.Ι Then
                     txt = ma.ml.Τµ
                     sz = g.MeasureString(txt, fnt, 1000, sf)
                     tx = x0 + 37 : ty = y - (sz.Height / 2)
                     g.DrawString(txt, fnt, Brushes.Black, tx, ty)
                 Else
-                    txt = ma.ml.Τµ & Format(Val(bib(biz, 12)), ma.ml.lmt)
+                    txt = ma.ml.Τµ & Format(Val(PrintスラブList(PrintスラブRow, 12)), ma.ml.lmt)
                     sz = g.MeasureString(txt, fnt, 1000, sf)
                     tx = x0 + 37 : ty = y - (sz.Height / 2)
                     g.DrawString(txt, fnt, Brushes.Black, tx, ty)
                 End If
-                txt = Format(Val(bib(biz, 13)), ma.ml.lmt)
+                txt = Format(Val(PrintスラブList(PrintスラブRow, 13)), ma.ml.lmt)
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = (x0 + 63) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-                If bib(biz, 3) = ma.ml.τ Then
+                If PrintスラブList(PrintスラブRow, 3) = ma.ml.τ Then
                 Else
-                    txt = Format(Val(bib(biz, 14)), ma.ml.lmt)
+                    txt = Format(Val(PrintスラブList(PrintスラブRow, 14)), ma.ml.lmt)
                     sz = g.MeasureString(txt, fnt, 1000, sf)
                     tx = (x0 + 81) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                     g.DrawString(txt, fnt, Brushes.Black, tx, ty)
                 End If
-                txt = Format(Val(bib(biz, 15)), ma.ml.lmt)
+                txt = Format(Val(PrintスラブList(PrintスラブRow, 15)), ma.ml.lmt)
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = (x0 + 99) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
             End If
             If hasPair Then
-                If bib(biz + 1, 57) = ma.ml.mxc Then
-                    txt = Format(Val(bib(biz + 1, 26)), ma.ml.kfa)
+                If PrintスラブList(PrintスラブRow + 1, 57) = ma.ml.mxc Then
+                    txt = Format(Val(PrintスラブList(PrintスラブRow + 1, 26)), ma.ml.kfa)
                     sz = g.MeasureString(txt, fnt, 1000, sf)
                     tx = (x0 + 126) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                     g.DrawString(txt, fnt, Brushes.Black, tx, ty)
                 Else
-                    If bib(biz, 3) = ma.ml.Ι Then
+                    If PrintスラブList(PrintスラブRow, 3) = ma.ml.Ι Then
                         txt = ma.ml.Τµ
                         sz = g.MeasureString(txt, fnt, 1000, sf)
                         tx = x0 + 109 : ty = y - (sz.Height / 2)
                         g.DrawString(txt, fnt, Brushes.Black, tx, ty)
                     Else
-                        txt = ma.ml.Τµ & Format(Val(bib(biz + 1, 12)), ma.ml.lmt)
+                        txt = ma.ml.Τµ & Format(Val(PrintスラブList(PrintスラブRow + 1, 12)), ma.ml.lmt)
                         sz = g.MeasureString(txt, fnt, 1000, sf)
                         tx = x0 + 109 : ty = y - (sz.Height / 2)
                         g.DrawString(txt, fnt, Brushes.Black, tx, ty)
                     End If
-                    txt = Format(Val(bib(biz + 1, 13)), ma.ml.lmt)
+                    txt = Format(Val(PrintスラブList(PrintスラブRow + 1, 13)), ma.ml.lmt)
                     sz = g.MeasureString(txt, fnt, 1000, sf)
                     tx = (x0 + 135) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                     g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-                    If bib(biz, 3) = ma.ml.τ Then
+                    If PrintスラブList(PrintスラブRow, 3) = ma.ml.τ Then
                     Else
-                        txt = Format(Val(bib(biz + 1, 14)), ma.ml.lmt)
+                        txt = Format(Val(PrintスラブList(PrintスラブRow + 1, 14)), ma.ml.lmt)
                         sz = g.MeasureString(txt, fnt, 1000, sf)
                         tx = (x0 + 153) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                         g.DrawString(txt, fnt, Brushes.Black, tx, ty)
                     End If
-                    txt = Format(Val(bib(biz + 1, 15)), ma.ml.lmt)
+                    txt = Format(Val(PrintスラブList(PrintスラブRow + 1, 15)), ma.ml.lmt)
                     sz = g.MeasureString(txt, fnt, 1000, sf)
                     tx = (x0 + 171) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                     g.DrawString(txt, fnt, Brushes.Black, tx, ty)
@@ -530,10 +530,10 @@ Partial Public Class betakiso
             g.DrawLine(linePen, x0 + 12, y, x0 + 180, y)
             ' A merged beam closes its single cell with a divider at 72 (or 144 for the right
             ' beam) from ySub. Unmerged beams get no divider there.
-            If bib(biz, 57) = ma.ml.mxc Then
+            If PrintスラブList(PrintスラブRow, 57) = ma.ml.mxc Then
                 g.DrawLine(linePen, x0 + 72, ySub, x0 + 72, y)
             End If
-            If bib(biz + 1, 57) = ma.ml.mxc Then
+            If PrintスラブList(PrintスラブRow + 1, 57) = ma.ml.mxc Then
                 g.DrawLine(linePen, x0 + 144, ySub, x0 + 144, y)
             End If
             y += 2.5
@@ -541,36 +541,36 @@ Partial Public Class betakiso
             sz = g.MeasureString(txt, fnt, 1000, sf)
             tx = x0 + 15 : ty = y - (sz.Height / 2)
             g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-            txt = Format(Val(bib(biz, 29)), ma.ml.kfa)
+            txt = Format(Val(PrintスラブList(PrintスラブRow, 29)), ma.ml.kfa)
             sz = g.MeasureString(txt, fnt, 1000, sf)
             tx = (x0 + 45) - (sz.Width / 2) : ty = y - (sz.Height / 2)
             g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-            txt = Format(Val(bib(biz, 30)), ma.ml.kfa)
+            txt = Format(Val(PrintスラブList(PrintスラブRow, 30)), ma.ml.kfa)
             sz = g.MeasureString(txt, fnt, 1000, sf)
             tx = (x0 + 63) - (sz.Width / 2) : ty = y - (sz.Height / 2)
             g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-            txt = Format(Val(bib(biz, 31)), ma.ml.kfa)
+            txt = Format(Val(PrintスラブList(PrintスラブRow, 31)), ma.ml.kfa)
             sz = g.MeasureString(txt, fnt, 1000, sf)
             tx = (x0 + 81) - (sz.Width / 2) : ty = y - (sz.Height / 2)
             g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-            txt = Format(Val(bib(biz, 32)), ma.ml.kfa)
+            txt = Format(Val(PrintスラブList(PrintスラブRow, 32)), ma.ml.kfa)
             sz = g.MeasureString(txt, fnt, 1000, sf)
             tx = (x0 + 99) - (sz.Width / 2) : ty = y - (sz.Height / 2)
             g.DrawString(txt, fnt, Brushes.Black, tx, ty)
             If hasPair Then
-                txt = Format(Val(bib(biz + 1, 29)), ma.ml.kfa)
+                txt = Format(Val(PrintスラブList(PrintスラブRow + 1, 29)), ma.ml.kfa)
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = (x0 + 117) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-                txt = Format(Val(bib(biz + 1, 30)), ma.ml.kfa)
+                txt = Format(Val(PrintスラブList(PrintスラブRow + 1, 30)), ma.ml.kfa)
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = (x0 + 135) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-                txt = Format(Val(bib(biz + 1, 31)), ma.ml.kfa)
+                txt = Format(Val(PrintスラブList(PrintスラブRow + 1, 31)), ma.ml.kfa)
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = (x0 + 153) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-                txt = Format(Val(bib(biz + 1, 32)), ma.ml.kfa)
+                txt = Format(Val(PrintスラブList(PrintスラブRow + 1, 32)), ma.ml.kfa)
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = (x0 + 171) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
@@ -587,7 +587,7 @@ Partial Public Class betakiso
             y += 2.5
             ' The slab labels appear when either beam has its flag set in column 8 of Betaスラブ.
             ' Each beam's slab values are drawn only under that beam's own flag.
-            If ma.mh.Betaスラブ(biz, 8) = ma.ml.mxc Or ma.mh.Betaスラブ(biz + 1, 8) = ma.ml.mxc Then
+            If ma.mh.Betaスラブ(PrintスラブRow, 8) = ma.ml.mxc Or ma.mh.Betaスラブ(PrintスラブRow + 1, 8) = ma.ml.mxc Then
                 txt = ma.ml.stp
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = (x0 + 6) - (sz.Width / 2) : ty = y - (sz.Height / 2)
@@ -597,7 +597,7 @@ Partial Public Class betakiso
                 tx = x0 + 15 : ty = y - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
                 If hasSlab Then
-                    If Val(bib(biz, 24)) * 1.5 < Val(bib(biz, 33)) Then
+                    If Val(PrintスラブList(PrintスラブRow, 24)) * 1.5 < Val(PrintスラブList(PrintスラブRow, 33)) Then
                         txt = ma.ml.lux
                         sz = g.MeasureString(txt, fnt, 1000, sf)
                         tx = x0 + 37 : ty = y - (sz.Height / 2)
@@ -606,30 +606,30 @@ Partial Public Class betakiso
                 End If
             End If
             ' The left beam's slab value and its stq text follow hasSlab, which is taken from
-            ' column 8 of bib.
+            ' column 8 of PrintスラブList.
             If hasSlab Then
-                txt = Format(Val(bib(biz, 33)), ma.ml.kfa)
+                txt = Format(Val(PrintスラブList(PrintスラブRow, 33)), ma.ml.kfa)
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = (x0 + 54) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-                txt = ma.ml.stq & Format(Val(bib(biz, 34)), ma.ml.kfa)
+                txt = ma.ml.stq & Format(Val(PrintスラブList(PrintスラブRow, 34)), ma.ml.kfa)
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = x0 + 72 : ty = y - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
             End If
             If hasPair Then
-                If ma.mh.Betaスラブ(biz + 1, 8) = ma.ml.mxc Then
-                    If Val(bib(biz + 1, 24)) * 1.5 < Val(bib(biz + 1, 33)) Then
+                If ma.mh.Betaスラブ(PrintスラブRow + 1, 8) = ma.ml.mxc Then
+                    If Val(PrintスラブList(PrintスラブRow + 1, 24)) * 1.5 < Val(PrintスラブList(PrintスラブRow + 1, 33)) Then
                         txt = ma.ml.lux
                         sz = g.MeasureString(txt, fnt, 1000, sf)
                         tx = x0 + 109 : ty = y - (sz.Height / 2)
                         g.DrawString(txt, fnt, Brushes.Black, tx, ty)
                     End If
-                    txt = Format(Val(bib(biz + 1, 33)), ma.ml.kfa)
+                    txt = Format(Val(PrintスラブList(PrintスラブRow + 1, 33)), ma.ml.kfa)
                     sz = g.MeasureString(txt, fnt, 1000, sf)
                     tx = (x0 + 126) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                     g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-                    txt = ma.ml.stq & Format(Val(bib(biz + 1, 34)), ma.ml.kfa)
+                    txt = ma.ml.stq & Format(Val(PrintスラブList(PrintスラブRow + 1, 34)), ma.ml.kfa)
                     sz = g.MeasureString(txt, fnt, 1000, sf)
                     tx = x0 + 144 : ty = y - (sz.Height / 2)
                     g.DrawString(txt, fnt, Brushes.Black, tx, ty)
@@ -639,18 +639,18 @@ Partial Public Class betakiso
             ySub = y
             linePen.Width = 0.1
             g.DrawLine(linePen, x0 + 12, y, x0 + 36, y)
-            If bib(biz, 57) = ma.ml.mxc Then
+            If PrintスラブList(PrintスラブRow, 57) = ma.ml.mxc Then
                 g.DrawLine(linePen, x0 + 36, y, x0 + 72, y)
             Else
                 g.DrawLine(linePen, x0 + 36, y, x0 + 108, y)
             End If
-            If bib(biz + 1, 57) = ma.ml.mxc Then
+            If PrintスラブList(PrintスラブRow + 1, 57) = ma.ml.mxc Then
                 g.DrawLine(linePen, x0 + 108, y, x0 + 144, y)
             Else
                 g.DrawLine(linePen, x0 + 108, y, x0 + 180, y)
             End If
             y += 2.5
-            If ma.mh.Betaスラブ(biz, 8) = ma.ml.mxc Or ma.mh.Betaスラブ(biz + 1, 8) = ma.ml.mxc Then
+            If ma.mh.Betaスラブ(PrintスラブRow, 8) = ma.ml.mxc Or ma.mh.Betaスラブ(PrintスラブRow + 1, 8) = ma.ml.mxc Then
                 txt = ma.ml.stn
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = x0 + 15 : ty = y - (sz.Height / 2)
@@ -658,9 +658,9 @@ Partial Public Class betakiso
             End If
             ' For a beam with a slab flag, a merged beam (column 57 = mxc) shows the column 35
             ' value centred at +54. An unmerged beam gets only Τµ.
-            If ma.mh.Betaスラブ(biz, 8) = ma.ml.mxc Then
-                If bib(biz, 57) = ma.ml.mxc Then
-                    txt = Format(Val(bib(biz, 35)), ma.ml.kfa)
+            If ma.mh.Betaスラブ(PrintスラブRow, 8) = ma.ml.mxc Then
+                If PrintスラブList(PrintスラブRow, 57) = ma.ml.mxc Then
+                    txt = Format(Val(PrintスラブList(PrintスラブRow, 35)), ma.ml.kfa)
                     sz = g.MeasureString(txt, fnt, 1000, sf)
                     tx = (x0 + 54) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                     g.DrawString(txt, fnt, Brushes.Black, tx, ty)
@@ -672,9 +672,9 @@ Partial Public Class betakiso
                 End If
             End If
             If hasPair Then
-                If ma.mh.Betaスラブ(biz + 1, 8) = ma.ml.mxc Then
-                    If bib(biz + 1, 57) = ma.ml.mxc Then
-                        txt = Format(Val(bib(biz + 1, 35)), ma.ml.kfa)
+                If ma.mh.Betaスラブ(PrintスラブRow + 1, 8) = ma.ml.mxc Then
+                    If PrintスラブList(PrintスラブRow + 1, 57) = ma.ml.mxc Then
+                        txt = Format(Val(PrintスラブList(PrintスラブRow + 1, 35)), ma.ml.kfa)
                         sz = g.MeasureString(txt, fnt, 1000, sf)
                         tx = (x0 + 126) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                         g.DrawString(txt, fnt, Brushes.Black, tx, ty)
@@ -690,52 +690,52 @@ Partial Public Class betakiso
             yCol = y
             linePen.Width = 0.1
             g.DrawLine(linePen, x0 + 12, y, x0 + 180, y)
-            If bib(biz, 57) = ma.ml.mxc Then
+            If PrintスラブList(PrintスラブRow, 57) = ma.ml.mxc Then
                 g.DrawLine(linePen, x0 + 72, ySub, x0 + 72, y)
             End If
-            If bib(biz + 1, 57) = ma.ml.mxc Then
+            If PrintスラブList(PrintスラブRow + 1, 57) = ma.ml.mxc Then
                 g.DrawLine(linePen, x0 + 144, ySub, x0 + 144, y)
             End If
             y += 2.5
-            If ma.mh.Betaスラブ(biz, 8) = ma.ml.mxc Or ma.mh.Betaスラブ(biz + 1, 8) = ma.ml.mxc Then
+            If ma.mh.Betaスラブ(PrintスラブRow, 8) = ma.ml.mxc Or ma.mh.Betaスラブ(PrintスラブRow + 1, 8) = ma.ml.mxc Then
                 txt = ma.ml.sto
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = x0 + 15 : ty = y - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
             End If
-            If ma.mh.Betaスラブ(biz, 8) = ma.ml.mxc Then
-                txt = Format(Val(bib(biz, 36)), ma.ml.kfa)
+            If ma.mh.Betaスラブ(PrintスラブRow, 8) = ma.ml.mxc Then
+                txt = Format(Val(PrintスラブList(PrintスラブRow, 36)), ma.ml.kfa)
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = (x0 + 45) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-                txt = Format(Val(bib(biz, 37)), ma.ml.kfa)
+                txt = Format(Val(PrintスラブList(PrintスラブRow, 37)), ma.ml.kfa)
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = (x0 + 63) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-                txt = Format(Val(bib(biz, 38)), ma.ml.kfa)
+                txt = Format(Val(PrintスラブList(PrintスラブRow, 38)), ma.ml.kfa)
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = (x0 + 81) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-                txt = Format(Val(bib(biz, 39)), ma.ml.kfa)
+                txt = Format(Val(PrintスラブList(PrintスラブRow, 39)), ma.ml.kfa)
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = (x0 + 99) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
             End If
             If hasPair Then
-                If ma.mh.Betaスラブ(biz + 1, 8) = ma.ml.mxc Then
-                    txt = Format(Val(bib(biz + 1, 36)), ma.ml.kfa)
+                If ma.mh.Betaスラブ(PrintスラブRow + 1, 8) = ma.ml.mxc Then
+                    txt = Format(Val(PrintスラブList(PrintスラブRow + 1, 36)), ma.ml.kfa)
                     sz = g.MeasureString(txt, fnt, 1000, sf)
                     tx = (x0 + 117) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                     g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-                    txt = Format(Val(bib(biz + 1, 37)), ma.ml.kfa)
+                    txt = Format(Val(PrintスラブList(PrintスラブRow + 1, 37)), ma.ml.kfa)
                     sz = g.MeasureString(txt, fnt, 1000, sf)
                     tx = (x0 + 135) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                     g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-                    txt = Format(Val(bib(biz + 1, 38)), ma.ml.kfa)
+                    txt = Format(Val(PrintスラブList(PrintスラブRow + 1, 38)), ma.ml.kfa)
                     sz = g.MeasureString(txt, fnt, 1000, sf)
                     tx = (x0 + 153) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                     g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-                    txt = Format(Val(bib(biz + 1, 39)), ma.ml.kfa)
+                    txt = Format(Val(PrintスラブList(PrintスラブRow + 1, 39)), ma.ml.kfa)
                     sz = g.MeasureString(txt, fnt, 1000, sf)
                     tx = (x0 + 171) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                     g.DrawString(txt, fnt, Brushes.Black, tx, ty)
@@ -752,36 +752,36 @@ Partial Public Class betakiso
             sz = g.MeasureString(txt, fnt, 1000, sf)
             tx = (x0 + 18) - (sz.Width / 2) : ty = y - (sz.Height / 2)
             g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-            txt = Format(Val(bib(biz, 40)), ma.ml.җ)
+            txt = Format(Val(PrintスラブList(PrintスラブRow, 40)), ma.ml.җ)
             sz = g.MeasureString(txt, fnt, 1000, sf)
             tx = (x0 + 45) - (sz.Width / 2) : ty = y - (sz.Height / 2)
             g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-            txt = Format(Val(bib(biz, 41)), ma.ml.җ)
+            txt = Format(Val(PrintスラブList(PrintスラブRow, 41)), ma.ml.җ)
             sz = g.MeasureString(txt, fnt, 1000, sf)
             tx = (x0 + 63) - (sz.Width / 2) : ty = y - (sz.Height / 2)
             g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-            txt = Format(Val(bib(biz, 42)), ma.ml.җ)
+            txt = Format(Val(PrintスラブList(PrintスラブRow, 42)), ma.ml.җ)
             sz = g.MeasureString(txt, fnt, 1000, sf)
             tx = (x0 + 81) - (sz.Width / 2) : ty = y - (sz.Height / 2)
             g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-            txt = Format(Val(bib(biz, 43)), ma.ml.җ)
+            txt = Format(Val(PrintスラブList(PrintスラブRow, 43)), ma.ml.җ)
             sz = g.MeasureString(txt, fnt, 1000, sf)
             tx = (x0 + 99) - (sz.Width / 2) : ty = y - (sz.Height / 2)
             g.DrawString(txt, fnt, Brushes.Black, tx, ty)
             If hasPair Then
-                txt = Format(Val(bib(biz + 1, 40)), ma.ml.җ)
+                txt = Format(Val(PrintスラブList(PrintスラブRow + 1, 40)), ma.ml.җ)
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = (x0 + 117) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-                txt = Format(Val(bib(biz + 1, 41)), ma.ml.җ)
+                txt = Format(Val(PrintスラブList(PrintスラブRow + 1, 41)), ma.ml.җ)
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = (x0 + 135) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-                txt = Format(Val(bib(biz + 1, 42)), ma.ml.җ)
+                txt = Format(Val(PrintスラブList(PrintスラブRow + 1, 42)), ma.ml.җ)
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = (x0 + 153) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-                txt = Format(Val(bib(biz + 1, 43)), ma.ml.җ)
+                txt = Format(Val(PrintスラブList(PrintスラブRow + 1, 43)), ma.ml.җ)
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = (x0 + 171) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
@@ -805,7 +805,7 @@ Partial Public Class betakiso
             fnt = New Font(ma.ml.ntc, 7, FontStyle.Regular)
             ' A column 56 value of 1 selects suffix oxk, and any other value selects owy. The
             ' suffix is chosen per beam, so it is set again before the second beam's cells.
-            If bib(biz, 56) = 1 Then
+            If PrintスラブList(PrintスラブRow, 56) = 1 Then
                 suffix = ma.ml.oxk
             Else
                 suffix = ma.ml.owy
@@ -813,64 +813,64 @@ Partial Public Class betakiso
             ' Each cell joins the trimmed text from columns 44–47 to the count in columns 48–51
             ' with kfs and mao. A cell stays blank unless its count is positive. The next row
             ' reuses columns 44–47 with the counts in 52–55 and draws them without that test.
-            If Val(bib(biz, 48)) > 0 Then
-                txt = Trim(bib(biz, 44))
-                txt = txt & ma.ml.kfs & bib(biz, 48) & ma.ml.mao & suffix
+            If Val(PrintスラブList(PrintスラブRow, 48)) > 0 Then
+                txt = Trim(PrintスラブList(PrintスラブRow, 44))
+                txt = txt & ma.ml.kfs & PrintスラブList(PrintスラブRow, 48) & ma.ml.mao & suffix
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = (x0 + 45) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
             End If
-            If Val(bib(biz, 49)) > 0 Then
-                txt = Trim(bib(biz, 45))
-                txt = txt & ma.ml.kfs & bib(biz, 49) & ma.ml.mao & suffix
+            If Val(PrintスラブList(PrintスラブRow, 49)) > 0 Then
+                txt = Trim(PrintスラブList(PrintスラブRow, 45))
+                txt = txt & ma.ml.kfs & PrintスラブList(PrintスラブRow, 49) & ma.ml.mao & suffix
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = (x0 + 63) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
             End If
-            If Val(bib(biz, 50)) > 0 Then
-                txt = Trim(bib(biz, 46))
-                txt = txt & ma.ml.kfs & bib(biz, 50) & ma.ml.mao & suffix
+            If Val(PrintスラブList(PrintスラブRow, 50)) > 0 Then
+                txt = Trim(PrintスラブList(PrintスラブRow, 46))
+                txt = txt & ma.ml.kfs & PrintスラブList(PrintスラブRow, 50) & ma.ml.mao & suffix
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = (x0 + 81) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
             End If
-            If Val(bib(biz, 51)) > 0 Then
-                txt = Trim(bib(biz, 47))
-                txt = txt & ma.ml.kfs & bib(biz, 51) & ma.ml.mao & suffix
+            If Val(PrintスラブList(PrintスラブRow, 51)) > 0 Then
+                txt = Trim(PrintスラブList(PrintスラブRow, 47))
+                txt = txt & ma.ml.kfs & PrintスラブList(PrintスラブRow, 51) & ma.ml.mao & suffix
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = (x0 + 99) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
             End If
             If hasPair Then
-                If bib(biz + 1, 56) = 1 Then
+                If PrintスラブList(PrintスラブRow + 1, 56) = 1 Then
                     suffix = ma.ml.oxk
                 Else
                     suffix = ma.ml.owy
                 End If
-                If Val(bib(biz + 1, 48)) > 0 Then
-                    txt = Trim(bib(biz + 1, 44))
-                    txt = txt & ma.ml.kfs & bib(biz + 1, 48) & ma.ml.mao & suffix
+                If Val(PrintスラブList(PrintスラブRow + 1, 48)) > 0 Then
+                    txt = Trim(PrintスラブList(PrintスラブRow + 1, 44))
+                    txt = txt & ma.ml.kfs & PrintスラブList(PrintスラブRow + 1, 48) & ma.ml.mao & suffix
                     sz = g.MeasureString(txt, fnt, 1000, sf)
                     tx = (x0 + 117) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                     g.DrawString(txt, fnt, Brushes.Black, tx, ty)
                 End If
-                If Val(bib(biz + 1, 49)) > 0 Then
-                    txt = Trim(bib(biz + 1, 45))
-                    txt = txt & ma.ml.kfs & bib(biz + 1, 49) & ma.ml.mao & suffix
+                If Val(PrintスラブList(PrintスラブRow + 1, 49)) > 0 Then
+                    txt = Trim(PrintスラブList(PrintスラブRow + 1, 45))
+                    txt = txt & ma.ml.kfs & PrintスラブList(PrintスラブRow + 1, 49) & ma.ml.mao & suffix
                     sz = g.MeasureString(txt, fnt, 1000, sf)
                     tx = (x0 + 135) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                     g.DrawString(txt, fnt, Brushes.Black, tx, ty)
                 End If
-                If Val(bib(biz + 1, 50)) > 0 Then
-                    txt = Trim(bib(biz + 1, 46))
-                    txt = txt & ma.ml.kfs & bib(biz + 1, 50) & ma.ml.mao & suffix
+                If Val(PrintスラブList(PrintスラブRow + 1, 50)) > 0 Then
+                    txt = Trim(PrintスラブList(PrintスラブRow + 1, 46))
+                    txt = txt & ma.ml.kfs & PrintスラブList(PrintスラブRow + 1, 50) & ma.ml.mao & suffix
                     sz = g.MeasureString(txt, fnt, 1000, sf)
                     tx = (x0 + 153) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                     g.DrawString(txt, fnt, Brushes.Black, tx, ty)
                 End If
-                If Val(bib(biz + 1, 51)) > 0 Then
-                    txt = Trim(bib(biz + 1, 47))
-                    txt = txt & ma.ml.kfs & bib(biz + 1, 51) & ma.ml.mao & suffix
+                If Val(PrintスラブList(PrintスラブRow + 1, 51)) > 0 Then
+                    txt = Trim(PrintスラブList(PrintスラブRow + 1, 47))
+                    txt = txt & ma.ml.kfs & PrintスラブList(PrintスラブRow + 1, 51) & ma.ml.mao & suffix
                     sz = g.MeasureString(txt, fnt, 1000, sf)
                     tx = (x0 + 171) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                     g.DrawString(txt, fnt, Brushes.Black, tx, ty)
@@ -889,54 +889,54 @@ Partial Public Class betakiso
             tx = x0 + 15 : ty = y - (sz.Height / 2)
             g.DrawString(txt, fnt, Brushes.Black, tx, ty)
             fnt = New Font(ma.ml.ntc, 7, FontStyle.Regular)
-            If bib(biz, 56) = 1 Then
+            If PrintスラブList(PrintスラブRow, 56) = 1 Then
                 suffix = ma.ml.oxk
             Else
                 suffix = ma.ml.owy
             End If
-            txt = Trim(bib(biz, 44))
-            txt = txt & ma.ml.kfs & bib(biz, 52) & ma.ml.mao & suffix
+            txt = Trim(PrintスラブList(PrintスラブRow, 44))
+            txt = txt & ma.ml.kfs & PrintスラブList(PrintスラブRow, 52) & ma.ml.mao & suffix
             sz = g.MeasureString(txt, fnt, 1000, sf)
             tx = (x0 + 45) - (sz.Width / 2) : ty = y - (sz.Height / 2)
             g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-            txt = Trim(bib(biz, 45))
-            txt = txt & ma.ml.kfs & bib(biz, 53) & ma.ml.mao & suffix
+            txt = Trim(PrintスラブList(PrintスラブRow, 45))
+            txt = txt & ma.ml.kfs & PrintスラブList(PrintスラブRow, 53) & ma.ml.mao & suffix
             sz = g.MeasureString(txt, fnt, 1000, sf)
             tx = (x0 + 63) - (sz.Width / 2) : ty = y - (sz.Height / 2)
             g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-            txt = Trim(bib(biz, 46))
-            txt = txt & ma.ml.kfs & bib(biz, 54) & ma.ml.mao & suffix
+            txt = Trim(PrintスラブList(PrintスラブRow, 46))
+            txt = txt & ma.ml.kfs & PrintスラブList(PrintスラブRow, 54) & ma.ml.mao & suffix
             sz = g.MeasureString(txt, fnt, 1000, sf)
             tx = (x0 + 81) - (sz.Width / 2) : ty = y - (sz.Height / 2)
             g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-            txt = Trim(bib(biz, 47))
-            txt = txt & ma.ml.kfs & bib(biz, 55) & ma.ml.mao & suffix
+            txt = Trim(PrintスラブList(PrintスラブRow, 47))
+            txt = txt & ma.ml.kfs & PrintスラブList(PrintスラブRow, 55) & ma.ml.mao & suffix
             sz = g.MeasureString(txt, fnt, 1000, sf)
             tx = (x0 + 99) - (sz.Width / 2) : ty = y - (sz.Height / 2)
             g.DrawString(txt, fnt, Brushes.Black, tx, ty)
             If hasPair Then
-                If bib(biz + 1, 56) = 1 Then
+                If PrintスラブList(PrintスラブRow + 1, 56) = 1 Then
                     suffix = ma.ml.oxk
                 Else
                     suffix = ma.ml.owy
                 End If
-                txt = Trim(bib(biz + 1, 44))
-                txt = txt & ma.ml.kfs & bib(biz + 1, 52) & ma.ml.mao & suffix
+                txt = Trim(PrintスラブList(PrintスラブRow + 1, 44))
+                txt = txt & ma.ml.kfs & PrintスラブList(PrintスラブRow + 1, 52) & ma.ml.mao & suffix
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = (x0 + 117) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-                txt = Trim(bib(biz + 1, 45))
-                txt = txt & ma.ml.kfs & bib(biz + 1, 53) & ma.ml.mao & suffix
+                txt = Trim(PrintスラブList(PrintスラブRow + 1, 45))
+                txt = txt & ma.ml.kfs & PrintスラブList(PrintスラブRow + 1, 53) & ma.ml.mao & suffix
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = (x0 + 135) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-                txt = Trim(bib(biz + 1, 46))
-                txt = txt & ma.ml.kfs & bib(biz + 1, 54) & ma.ml.mao & suffix
+                txt = Trim(PrintスラブList(PrintスラブRow + 1, 46))
+                txt = txt & ma.ml.kfs & PrintスラブList(PrintスラブRow + 1, 54) & ma.ml.mao & suffix
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = (x0 + 153) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
-                txt = Trim(bib(biz + 1, 47))
-                txt = txt & ma.ml.kfs & bib(biz + 1, 55) & ma.ml.mao & suffix
+                txt = Trim(PrintスラブList(PrintスラブRow + 1, 47))
+                txt = txt & ma.ml.kfs & PrintスラブList(PrintスラブRow + 1, 55) & ma.ml.mao & suffix
                 sz = g.MeasureString(txt, fnt, 1000, sf)
                 tx = (x0 + 171) - (sz.Width / 2) : ty = y - (sz.Height / 2)
                 g.DrawString(txt, fnt, Brushes.Black, tx, ty)
@@ -962,18 +962,18 @@ Partial Public Class betakiso
             g.DrawLine(linePen, x0 + 144, yCol, x0 + 144, y)
             g.DrawLine(linePen, x0 + 162, yCol, x0 + 162, y)
             ' The loop stops at row 8 because rows 8 and 9 are the last possible pair. Otherwise
-            ' it goes on while row biz + 2 has a name, and ends after the third block. biz is not
+            ' it goes on while row PrintスラブRow + 2 has a name, and ends after the third block. PrintスラブRow is not
             ' advanced on exit, so the notes below test the last pair drawn.
-            If biz = 8 Then
+            If PrintスラブRow = 8 Then
                 Exit Do
-            ElseIf bib(biz + 2, 0) <> "" Then
+            ElseIf PrintスラブList(PrintスラブRow + 2, 0) <> "" Then
                 rows += 1
                 If rows = 3 Then Exit Do
             Else
                 Exit Do
             End If
 
-            biz += 2
+            PrintスラブRow += 2
             ' Leaves a 2 mm gap between blocks.
             y += 2
 
@@ -994,7 +994,7 @@ Partial Public Class betakiso
         tx = x0 + 108 : ty = y - (sz.Height / 2)
         g.DrawString(txt, fnt, Brushes.Black, tx, ty)
         ' The stt note depends only on column 57 of the last pair drawn.
-        If bib(biz, 57) = ma.ml.kjj Or bib(biz + 1, 57) = ma.ml.kjj Then
+        If PrintスラブList(PrintスラブRow, 57) = ma.ml.kjj Or PrintスラブList(PrintスラブRow + 1, 57) = ma.ml.kjj Then
             y += 3
             txt = ma.ml.stt
             sz = g.MeasureString(txt, fnt, 1000, sf)
@@ -1003,19 +1003,19 @@ Partial Public Class betakiso
         End If
 
         marks(0) = "" : marks(1) = "" : marks(2) = ""
-        ' bix = 2 searches rows 6 to 9 and any other value searches rows 0 to 5. The range is
-        ' fixed and does not follow biz.
-        If bix = 2 Then
+        ' BetaPrintSheetNo = 2 searches rows 6 to 9 and any other value searches rows 0 to 5. The range is
+        ' fixed and does not follow PrintスラブRow.
+        If BetaPrintSheetNo = 2 Then
             idx = 6
             Do
                 ' Each marker is recorded once, however many rows carry it. marks keeps only
                 ' presence in a fixed order, so the notes print in that order rather than in row
                 ' order.
-                If Trim(bib(idx, 1)) = ma.ml.kzt Then
+                If Trim(PrintスラブList(idx, 1)) = ma.ml.kzt Then
                     marks(0) = ma.ml.kzt
-                ElseIf Trim(bib(idx, 1)) = ma.ml.Б Then
+                ElseIf Trim(PrintスラブList(idx, 1)) = ma.ml.Б Then
                     marks(1) = ma.ml.Б
-                ElseIf Trim(bib(idx, 1)) = ma.ml.Њ Then
+                ElseIf Trim(PrintスラブList(idx, 1)) = ma.ml.Њ Then
                     marks(2) = ma.ml.Њ
                 End If
                 idx += 1
@@ -1024,11 +1024,11 @@ Partial Public Class betakiso
         Else
             idx = 0
             Do
-                If Trim(bib(idx, 1)) = ma.ml.kzt Then
+                If Trim(PrintスラブList(idx, 1)) = ma.ml.kzt Then
                     marks(0) = ma.ml.kzt
-                ElseIf Trim(bib(idx, 1)) = ma.ml.Б Then
+                ElseIf Trim(PrintスラブList(idx, 1)) = ma.ml.Б Then
                     marks(1) = ma.ml.Б
-                ElseIf Trim(bib(idx, 1)) = ma.ml.Њ Then
+                ElseIf Trim(PrintスラブList(idx, 1)) = ma.ml.Њ Then
                     marks(2) = ma.ml.Њ
                 End If
                 idx += 1
@@ -1071,14 +1071,14 @@ Partial Public Class betakiso
         ' The second set searches column 2 the same way. Each of its notes always moves down 3 mm,
         ' so its first line sits 3 mm below yNote when nothing from the first set was printed.
         marks(0) = "" : marks(1) = "" : marks(2) = ""
-        If bix = 2 Then
+        If BetaPrintSheetNo = 2 Then
             idx = 6
             Do
-                If Trim(bib(idx, 2)) = ma.ml.ΣҸ Then
+                If Trim(PrintスラブList(idx, 2)) = ma.ml.ΣҸ Then
                     marks(0) = ma.ml.ΣҸ
-                ElseIf Trim(bib(idx, 2)) = ma.ml.Σҹ Then
+                ElseIf Trim(PrintスラブList(idx, 2)) = ma.ml.Σҹ Then
                     marks(1) = ma.ml.Σҹ
-                ElseIf Trim(bib(idx, 2)) = ma.ml.ΣҺ Then
+                ElseIf Trim(PrintスラブList(idx, 2)) = ma.ml.ΣҺ Then
                     marks(2) = ma.ml.ΣҺ
                 End If
                 idx += 1
@@ -1087,11 +1087,11 @@ Partial Public Class betakiso
         Else
             idx = 0
             Do
-                If Trim(bib(idx, 2)) = ma.ml.ΣҸ Then
+                If Trim(PrintスラブList(idx, 2)) = ma.ml.ΣҸ Then
                     marks(0) = ma.ml.ΣҸ
-                ElseIf Trim(bib(idx, 2)) = ma.ml.Σҹ Then
+                ElseIf Trim(PrintスラブList(idx, 2)) = ma.ml.Σҹ Then
                     marks(1) = ma.ml.Σҹ
-                ElseIf Trim(bib(idx, 2)) = ma.ml.ΣҺ Then
+                ElseIf Trim(PrintスラブList(idx, 2)) = ma.ml.ΣҺ Then
                     marks(2) = ma.ml.ΣҺ
                 End If
                 idx += 1
@@ -1119,16 +1119,16 @@ Partial Public Class betakiso
 
         fnt = New Font(ma.ml.ntc, 9, FontStyle.Regular)
 
-        ' Prepares the next call. If rows remain after this page, biz moves past the last drawn
-        ' pair to the first undrawn one and bix becomes 2. If the last drawn pair is row 8, or row
-        ' biz + 2 has no name, the report ends with bix = 1 and biz left on the last drawn pair.
-        If biz = 8 Then
-            bix = 1
-        ElseIf bib(biz + 2, 0) <> "" Then
-            biz += 2
-            bix = 2
+        ' Prepares the next call. If rows remain after this page, PrintスラブRow moves past the last drawn
+        ' pair to the first undrawn one and BetaPrintSheetNo becomes 2. If the last drawn pair is row 8, or row
+        ' PrintスラブRow + 2 has no name, the report ends with BetaPrintSheetNo = 1 and PrintスラブRow left on the last drawn pair.
+        If PrintスラブRow = 8 Then
+            BetaPrintSheetNo = 1
+        ElseIf PrintスラブList(PrintスラブRow + 2, 0) <> "" Then
+            PrintスラブRow += 2
+            BetaPrintSheetNo = 2
         Else
-            bix = 1
+            BetaPrintSheetNo = 1
         End If
 
         ' Disposes the Graphics passed in, so nothing may draw on g after this call.

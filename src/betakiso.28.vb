@@ -1,11 +1,11 @@
 Partial Public Class betakiso
     Inherits System.Windows.Forms.Form
 
-    ' The beam check sheet reads the beam print list bic (the copy of ma.mh.Beta基礎梁 made by
+    ' The beam check sheet reads the beam print list Print基礎梁List (the copy of ma.mh.Beta基礎梁 made by
     ' betakisolist) under the name daihyo.
     Private ReadOnly Property daihyo As Object(,)
         Get
-            Return bic
+            Return Print基礎梁List
         End Get
     End Property
     Private safedaihyo As Integer

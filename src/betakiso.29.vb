@@ -6,7 +6,7 @@ Partial Public Class betakiso
     '**************************************************************************************
     Private Sub 改ページ2(ByVal g As Graphics)
         ' Draws one page: header, watermark, optional page number, title, up to two framed entries
-        ' of bid starting at bjb, then thirteen fixed note lines. It reads and advances bjb, bix
+        ' of Print人通口List starting at Print人通口Row, then thirteen fixed note lines. It reads and advances Print人通口Row, BetaPrintSheetNo
         ' and the page counter, so pages must be drawn in order. All coordinates and sizes are
         ' millimetres, because PageUnit is set before any drawing.
         Dim pos1, pos2, pos3 As Single          '標準描画位置
@@ -67,22 +67,22 @@ Partial Public Class betakiso
         '-------------------------------------------------------------------------------------
         '　描画開始座標の設定
         '-------------------------------------------------------------------------------------
-        If biq = False Then
-            ' With biq False the start is fixed at 15, 10, which is 1 mm higher than the offset
-            ' case with bis above 5.
+        If PrintMarginsSet = False Then
+            ' With PrintMarginsSet False the start is fixed at 15, 10, which is 1 mm higher than the offset
+            ' case with PrintableYmm above 5.
             baseX = 15                '描画基準座標（X方向）
             baseY = 10                '描画基準座標（Y方向）
         Else
-            ' bir and bis move the start left or up by up to 5 mm from 20 and 16. Any value above
-            ' 5 gives the same result as 5. For example, bir = 2 gives baseX = 18 and bir = 8
+            ' PrintableXmm and PrintableYmm move the start left or up by up to 5 mm from 20 and 16. Any value above
+            ' 5 gives the same result as 5. For example, PrintableXmm = 2 gives baseX = 18 and PrintableXmm = 8
             ' gives 15.
-            If bir <= 5 Then
-                baseX = 20 - bir          '描画基準座標（X方向）
+            If PrintableXmm <= 5 Then
+                baseX = 20 - PrintableXmm          '描画基準座標（X方向）
             Else
                 baseX = 15
             End If
-            If bis <= 5 Then
-                baseY = 16 - bis          '描画基準座標（Y方向）
+            If PrintableYmm <= 5 Then
+                baseY = 16 - PrintableYmm          '描画基準座標（Y方向）
             Else
                 baseY = 11
             End If
@@ -134,15 +134,15 @@ Partial Public Class betakiso
         '-------------------------------------------------------------------------------------
         '　ページ数の表示
         '-------------------------------------------------------------------------------------
-        bjc = ma.mh.ベタ基礎印刷頁
+        BetaPrintPageNo = ma.mh.ベタ基礎印刷頁
         ' The stored page counter is advanced on every page even when the number is not printed,
         ' so numbering stays continuous if printing of the number is turned on.
-        bjc += 1
-        ma.mh.ベタ基礎印刷頁 = bjc
+        BetaPrintPageNo += 1
+        ma.mh.ベタ基礎印刷頁 = BetaPrintPageNo
         If ma.mh.ベタ基礎印刷頁有 Then
             drawFont.Dispose()
             drawFont = New Font(ma.mh.InsatuFont, 10.5!, FontStyle.Regular)
-            drawText = ma.ml.nsy() & bjc & ma.ml.nsz()
+            drawText = ma.ml.nsy() & BetaPrintPageNo & ma.ml.nsz()
             textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
             ' baseX + 90 is the middle of the 180 mm frame. Subtracting the height puts the text's
             ' bottom edge at baseY + 275.
@@ -194,7 +194,7 @@ Partial Public Class betakiso
 
             ' Index 0 of an entry is shown here. It is also the field tested for an empty string
             ' to decide whether an entry exists.
-            drawText = CType(bid(bjb, 0), String)
+            drawText = CType(Print人通口List(Print人通口Row, 0), String)
             textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
             textX = baseX + 25
             textY = posY - (textSize.Height / 2)
@@ -218,7 +218,7 @@ Partial Public Class betakiso
             textY = posY - (textSize.Height / 2)
             g.DrawString(drawText, drawFont, Brushes.Black, textX, textY)
 
-            drawText = CType(bid(bjb, 31), String)
+            drawText = CType(Print人通口List(Print人通口Row, 31), String)
             textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
             textX = baseX + 88
             textY = posY - (textSize.Height / 2)
@@ -504,21 +504,21 @@ Partial Public Class betakiso
             posY += 2.5#
             ' Data values are centred on the same x positions as their heading columns (6, 18, 30
             ' and so on), so heading and value positions must change together.
-            drawText = CType(bid(bjb, 32), String)
+            drawText = CType(Print人通口List(Print人通口Row, 32), String)
             textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
             textX = baseX + 6 - (textSize.Width / 2)
             textY = posY - (textSize.Height / 2)
             g.DrawString(drawText, drawFont, Brushes.Black, textX, textY)
 
-            drawText = CType(bid(bjb, 33), String)
+            drawText = CType(Print人通口List(Print人通口Row, 33), String)
             textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
             textX = baseX + 18 - (textSize.Width / 2)
             textY = posY - (textSize.Height / 2)
             g.DrawString(drawText, drawFont, Brushes.Black, textX, textY)
             ' The choice between rvo and rvj reuses the two labels stacked in this column's
-            ' heading. The same comparison of bid(bjb, 34) with ma.ml.mxc() also picks the caption
+            ' heading. The same comparison of Print人通口List(Print人通口Row, 34) with ma.ml.mxc() also picks the caption
             ' and the fields of the two rows below, so all these tests must stay in step.
-            If bid(bjb, 34) = ma.ml.mxc() Then
+            If Print人通口List(Print人通口Row, 34) = ma.ml.mxc() Then
                 drawText = ma.ml.rvo()
             Else
                 drawText = ma.ml.rvj()
@@ -531,49 +531,49 @@ Partial Public Class betakiso
             ' The left group's columns (46, 62, 78, 98) take the odd indices 35 to 43. The right
             ' group takes the even partners 36 to 44 at x + 72: 118, 134, 150, 170. Only the
             ' second part of a joined value is trimmed.
-            drawText = CType(bid(bjb, 35) & ma.ml.ΣЃ() & Trim(bid(bjb, 37)), String)
+            drawText = CType(Print人通口List(Print人通口Row, 35) & ma.ml.ΣЃ() & Trim(Print人通口List(Print人通口Row, 37)), String)
             textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
             textX = baseX + 46 - (textSize.Width / 2)
             textY = posY - (textSize.Height / 2)
             g.DrawString(drawText, drawFont, Brushes.Black, textX, textY)
 
-            drawText = CType(bid(bjb, 39), String)
+            drawText = CType(Print人通口List(Print人通口Row, 39), String)
             textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
             textX = baseX + 62 - (textSize.Width / 2)
             textY = posY - (textSize.Height / 2)
             g.DrawString(drawText, drawFont, Brushes.Black, textX, textY)
 
-            drawText = CType(bid(bjb, 41), String)
+            drawText = CType(Print人通口List(Print人通口Row, 41), String)
             textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
             textX = baseX + 78 - (textSize.Width / 2)
             textY = posY - (textSize.Height / 2)
             g.DrawString(drawText, drawFont, Brushes.Black, textX, textY)
 
-            drawText = CType(bid(bjb, 43), String)
+            drawText = CType(Print人通口List(Print人通口Row, 43), String)
             textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
             textX = baseX + 98 - (textSize.Width / 2)
             textY = posY - (textSize.Height / 2)
             g.DrawString(drawText, drawFont, Brushes.Black, textX, textY)
 
-            drawText = CType(bid(bjb, 36) & ma.ml.ΣЃ() & Trim(bid(bjb, 38)), String)
+            drawText = CType(Print人通口List(Print人通口Row, 36) & ma.ml.ΣЃ() & Trim(Print人通口List(Print人通口Row, 38)), String)
             textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
             textX = baseX + 118 - (textSize.Width / 2)
             textY = posY - (textSize.Height / 2)
             g.DrawString(drawText, drawFont, Brushes.Black, textX, textY)
 
-            drawText = CType(bid(bjb, 40), String)
+            drawText = CType(Print人通口List(Print人通口Row, 40), String)
             textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
             textX = baseX + 134 - (textSize.Width / 2)
             textY = posY - (textSize.Height / 2)
             g.DrawString(drawText, drawFont, Brushes.Black, textX, textY)
 
-            drawText = CType(bid(bjb, 42), String)
+            drawText = CType(Print人通口List(Print人通口Row, 42), String)
             textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
             textX = baseX + 150 - (textSize.Width / 2)
             textY = posY - (textSize.Height / 2)
             g.DrawString(drawText, drawFont, Brushes.Black, textX, textY)
 
-            drawText = CType(bid(bjb, 44), String)
+            drawText = CType(Print人通口List(Print人通口Row, 44), String)
             textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
             textX = baseX + 170 - (textSize.Width / 2)
             textY = posY - (textSize.Height / 2)
@@ -609,8 +609,8 @@ Partial Public Class betakiso
             g.DrawString(drawText, drawFont, Brushes.Black, textX, textY)
 
             ' This caption is picked by the same comparison as the data row above: ΣЅ when
-            ' bid(bjb, 34) equals ma.ml.mxc(), otherwise ΣІ.
-            If bid(bjb, 34) = ma.ml.mxc() Then
+            ' Print人通口List(Print人通口Row, 34) equals ma.ml.mxc(), otherwise ΣІ.
+            If Print人通口List(Print人通口Row, 34) = ma.ml.mxc() Then
                 drawText = ma.ml.ΣЅ()
             Else
                 drawText = ma.ml.ΣІ()
@@ -631,7 +631,7 @@ Partial Public Class betakiso
             textY = posY - (textSize.Height / 2)
             g.DrawString(drawText, drawFont, Brushes.Black, textX, textY)
 
-            drawText = CType(bid(bjb, 1) & ma.ml.ΣЈ(), String)
+            drawText = CType(Print人通口List(Print人通口Row, 1) & ma.ml.ΣЈ(), String)
             textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
             ' The value is right-aligned so it ends at baseX + 57, 3 mm left of the divider at 60.
             ' The same pattern ends at 117 and 177. Labels start 3 mm inside each 60 mm cell, at
@@ -642,14 +642,14 @@ Partial Public Class betakiso
 
             ' When the values match, this row fills two cells: ΣЉ with index 46, and the cell from
             ' 120 to 180 stays empty. Otherwise it fills three cells with indices 45 and 5.
-            If bid(bjb, 34) = ma.ml.mxc() Then
+            If Print人通口List(Print人通口Row, 34) = ma.ml.mxc() Then
                 drawText = ma.ml.ΣЉ()
                 textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
                 textX = baseX + 63
                 textY = posY - (textSize.Height / 2)
                 g.DrawString(drawText, drawFont, Brushes.Black, textX, textY)
 
-                drawText = CType(bid(bjb, 46) & ma.ml.ΣЈ(), String)
+                drawText = CType(Print人通口List(Print人通口Row, 46) & ma.ml.ΣЈ(), String)
                 textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
                 textX = baseX + 117 - (textSize.Width)
                 textY = posY - (textSize.Height / 2)
@@ -661,7 +661,7 @@ Partial Public Class betakiso
                 textY = posY - (textSize.Height / 2)
                 g.DrawString(drawText, drawFont, Brushes.Black, textX, textY)
 
-                drawText = CType(bid(bjb, 45) & ma.ml.ΣЈ(), String)
+                drawText = CType(Print人通口List(Print人通口Row, 45) & ma.ml.ΣЈ(), String)
                 textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
                 textX = baseX + 117 - (textSize.Width)
                 textY = posY - (textSize.Height / 2)
@@ -673,7 +673,7 @@ Partial Public Class betakiso
                 textY = posY - (textSize.Height / 2)
                 g.DrawString(drawText, drawFont, Brushes.Black, textX, textY)
 
-                drawText = CType(bid(bjb, 5) & ma.ml.ΣЈ(), String)
+                drawText = CType(Print人通口List(Print人通口Row, 5) & ma.ml.ΣЈ(), String)
                 textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
                 textX = baseX + 177 - (textSize.Width)
                 textY = posY - (textSize.Height / 2)
@@ -690,7 +690,7 @@ Partial Public Class betakiso
             textY = posY - (textSize.Height / 2)
             g.DrawString(drawText, drawFont, Brushes.Black, textX, textY)
 
-            drawText = CType(bid(bjb, 2) & ma.ml.ΣЈ(), String)
+            drawText = CType(Print人通口List(Print人通口Row, 2) & ma.ml.ΣЈ(), String)
             textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
             textX = baseX + 57 - (textSize.Width)
             textY = posY - (textSize.Height / 2)
@@ -698,14 +698,14 @@ Partial Public Class betakiso
 
             ' This uses the same split as the row above: ΣЎ with index 33 when the values match,
             ' otherwise indices 4 and 6 in three cells.
-            If bid(bjb, 34) = ma.ml.mxc() Then
+            If Print人通口List(Print人通口Row, 34) = ma.ml.mxc() Then
                 drawText = ma.ml.ΣЎ()
                 textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
                 textX = baseX + 63
                 textY = posY - (textSize.Height / 2)
                 g.DrawString(drawText, drawFont, Brushes.Black, textX, textY)
 
-                drawText = CType(bid(bjb, 33) & ma.ml.ΣЈ(), String)
+                drawText = CType(Print人通口List(Print人通口Row, 33) & ma.ml.ΣЈ(), String)
                 textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
                 textX = baseX + 117 - (textSize.Width)
                 textY = posY - (textSize.Height / 2)
@@ -717,7 +717,7 @@ Partial Public Class betakiso
                 textY = posY - (textSize.Height / 2)
                 g.DrawString(drawText, drawFont, Brushes.Black, textX, textY)
 
-                drawText = CType(bid(bjb, 4) & ma.ml.ΣЈ(), String)
+                drawText = CType(Print人通口List(Print人通口Row, 4) & ma.ml.ΣЈ(), String)
                 textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
                 textX = baseX + 117 - (textSize.Width)
                 textY = posY - (textSize.Height / 2)
@@ -729,7 +729,7 @@ Partial Public Class betakiso
                 textY = posY - (textSize.Height / 2)
                 g.DrawString(drawText, drawFont, Brushes.Black, textX, textY)
 
-                drawText = CType(bid(bjb, 6) & ma.ml.ΣЈ(), String)
+                drawText = CType(Print人通口List(Print人通口Row, 6) & ma.ml.ΣЈ(), String)
                 textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
                 textX = baseX + 177 - (textSize.Width)
                 textY = posY - (textSize.Height / 2)
@@ -1035,43 +1035,43 @@ Partial Public Class betakiso
 
             ' Row one takes the odd indices 7 to 21, and row two takes the even partners 8 to 22
             ' under the same columns.
-            drawText = CType(bid(bjb, 7), String)
+            drawText = CType(Print人通口List(Print人通口Row, 7), String)
             textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
             textX = baseX + 24 - (textSize.Width / 2)
             textY = posY - (textSize.Height / 2)
             g.DrawString(drawText, drawFont, Brushes.Black, textX, textY)
 
-            drawText = CType(bid(bjb, 9) & ma.ml.ΣЃ() & Trim(bid(bjb, 11)), String)
+            drawText = CType(Print人通口List(Print人通口Row, 9) & ma.ml.ΣЃ() & Trim(Print人通口List(Print人通口Row, 11)), String)
             textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
             textX = baseX + 40 - (textSize.Width / 2)
             textY = posY - (textSize.Height / 2)
             g.DrawString(drawText, drawFont, Brushes.Black, textX, textY)
 
-            drawText = CType(bid(bjb, 13), String)
+            drawText = CType(Print人通口List(Print人通口Row, 13), String)
             textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
             textX = baseX + 56 - (textSize.Width / 2)
             textY = posY - (textSize.Height / 2)
             g.DrawString(drawText, drawFont, Brushes.Black, textX, textY)
 
-            drawText = CType(bid(bjb, 15), String)
+            drawText = CType(Print人通口List(Print人通口Row, 15), String)
             textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
             textX = baseX + 72 - (textSize.Width / 2)
             textY = posY - (textSize.Height / 2)
             g.DrawString(drawText, drawFont, Brushes.Black, textX, textY)
 
-            drawText = CType(bid(bjb, 17), String)
+            drawText = CType(Print人通口List(Print人通口Row, 17), String)
             textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
             textX = baseX + 86 - (textSize.Width / 2)
             textY = posY - (textSize.Height / 2)
             g.DrawString(drawText, drawFont, Brushes.Black, textX, textY)
 
-            drawText = CType(bid(bjb, 19), String)
+            drawText = CType(Print人通口List(Print人通口Row, 19), String)
             textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
             textX = baseX + 100 - (textSize.Width / 2)
             textY = posY - (textSize.Height / 2)
             g.DrawString(drawText, drawFont, Brushes.Black, textX, textY)
 
-            drawText = CType(bid(bjb, 21), String)
+            drawText = CType(Print人通口List(Print人通口Row, 21), String)
             textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
             textX = baseX + 114 - (textSize.Width / 2)
             textY = posY - (textSize.Height / 2)
@@ -1085,13 +1085,13 @@ Partial Public Class betakiso
             ' outer sides below.
             g.DrawLine(drawPen, baseX, posY, baseX + 120, posY)
 
-            drawText = CType(bid(bjb, 23), String)
+            drawText = CType(Print人通口List(Print人通口Row, 23), String)
             textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
             textX = baseX + 126 - (textSize.Width / 2)
             textY = posY - (textSize.Height / 2)
             g.DrawString(drawText, drawFont, Brushes.Black, textX, textY)
 
-            drawText = CType(bid(bjb, 25), String)
+            drawText = CType(Print人通口List(Print人通口Row, 25), String)
             textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
             textX = baseX + 138 - (textSize.Width / 2)
             textY = posY - (textSize.Height / 2)
@@ -1099,19 +1099,19 @@ Partial Public Class betakiso
 
             ' In column order the merged cells use 23, 25, 47, 27 and 29, so index 47 sits between
             ' 25 and 27.
-            drawText = CType(bid(bjb, 47), String)
+            drawText = CType(Print人通口List(Print人通口Row, 47), String)
             textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
             textX = baseX + 150 - (textSize.Width / 2)
             textY = posY - (textSize.Height / 2)
             g.DrawString(drawText, drawFont, Brushes.Black, textX, textY)
 
-            drawText = CType(bid(bjb, 27), String)
+            drawText = CType(Print人通口List(Print人通口Row, 27), String)
             textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
             textX = baseX + 162 - (textSize.Width / 2)
             textY = posY - (textSize.Height / 2)
             g.DrawString(drawText, drawFont, Brushes.Black, textX, textY)
 
-            drawText = CType(bid(bjb, 29), String)
+            drawText = CType(Print人通口List(Print人通口Row, 29), String)
             textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
             textX = baseX + 174 - (textSize.Width / 2)
             textY = posY - (textSize.Height / 2)
@@ -1127,43 +1127,43 @@ Partial Public Class betakiso
             textY = posY - (textSize.Height / 2)
             g.DrawString(drawText, drawFont, Brushes.Black, textX, textY)
 
-            drawText = CType(bid(bjb, 8), String)
+            drawText = CType(Print人通口List(Print人通口Row, 8), String)
             textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
             textX = baseX + 24 - (textSize.Width / 2)
             textY = posY - (textSize.Height / 2)
             g.DrawString(drawText, drawFont, Brushes.Black, textX, textY)
 
-            drawText = CType(bid(bjb, 10) & ma.ml.ΣЃ() & Trim(bid(bjb, 12)), String)
+            drawText = CType(Print人通口List(Print人通口Row, 10) & ma.ml.ΣЃ() & Trim(Print人通口List(Print人通口Row, 12)), String)
             textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
             textX = baseX + 40 - (textSize.Width / 2)
             textY = posY - (textSize.Height / 2)
             g.DrawString(drawText, drawFont, Brushes.Black, textX, textY)
 
-            drawText = CType(bid(bjb, 14), String)
+            drawText = CType(Print人通口List(Print人通口Row, 14), String)
             textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
             textX = baseX + 56 - (textSize.Width / 2)
             textY = posY - (textSize.Height / 2)
             g.DrawString(drawText, drawFont, Brushes.Black, textX, textY)
 
-            drawText = CType(bid(bjb, 16), String)
+            drawText = CType(Print人通口List(Print人通口Row, 16), String)
             textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
             textX = baseX + 72 - (textSize.Width / 2)
             textY = posY - (textSize.Height / 2)
             g.DrawString(drawText, drawFont, Brushes.Black, textX, textY)
 
-            drawText = CType(bid(bjb, 18), String)
+            drawText = CType(Print人通口List(Print人通口Row, 18), String)
             textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
             textX = baseX + 86 - (textSize.Width / 2)
             textY = posY - (textSize.Height / 2)
             g.DrawString(drawText, drawFont, Brushes.Black, textX, textY)
 
-            drawText = CType(bid(bjb, 20), String)
+            drawText = CType(Print人通口List(Print人通口Row, 20), String)
             textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
             textX = baseX + 100 - (textSize.Width / 2)
             textY = posY - (textSize.Height / 2)
             g.DrawString(drawText, drawFont, Brushes.Black, textX, textY)
 
-            drawText = CType(bid(bjb, 22), String)
+            drawText = CType(Print人通口List(Print人通口Row, 22), String)
             textSize = g.MeasureString(drawText, drawFont, 1000, strFormat)
             textX = baseX + 114 - (textSize.Width / 2)
             textY = posY - (textSize.Height / 2)
@@ -1202,10 +1202,10 @@ Partial Public Class betakiso
             End If
 
             ' A non-empty field 0 in the next entry means that entry is present, and an empty
-            ' string ends the page after one frame. After this step bjb points at the entry drawn
+            ' string ends the page after one frame. After this step Print人通口Row points at the entry drawn
             ' second, and the 5 mm step separates the two frames.
-            If frameAdded = False And bid(bjb + 1, 0) <> "" Then
-                bjb += 1
+            If frameAdded = False And Print人通口List(Print人通口Row + 1, 0) <> "" Then
+                Print人通口Row += 1
                 posY += 5
                 frameAdded = True
             Else
@@ -1354,8 +1354,8 @@ Partial Public Class betakiso
         '-------------------------------------------------------------------------------------
         '　ループチェック（改頁が発生した場合）
         '-------------------------------------------------------------------------------------
-        If bjb = 9 Then          ' 枠数10枚以上の時
-            bix = 1
+        If Print人通口Row = 9 Then          ' 枠数10枚以上の時
+            BetaPrintSheetNo = 1
             ' g is disposed on every exit path, so the caller must not draw with it after this
             ' returns.
             g.Dispose()
@@ -1365,23 +1365,23 @@ Partial Public Class betakiso
         ' frameAdded is still False only when the entry after the first frame was empty, so
         ' nothing is left to print.
         If frameAdded = False Then       'すべての項目が印刷された時
-            bix = 1
+            BetaPrintSheetNo = 1
             g.Dispose()
             Exit Sub
         End If
 
         ' Two frames were drawn. If the entry after the second one is empty, the run is complete.
-        If bid(bjb + 1, 0) = "" Then   '次の列が指定されていない時
-            bix = 1
+        If Print人通口List(Print人通口Row + 1, 0) = "" Then   '次の列が指定されていない時
+            BetaPrintSheetNo = 1
             g.Dispose()
             Exit Sub
         End If
 
         ' Otherwise step past the second drawn entry so the next call starts with the first
-        ' undrawn one. For example, if frames 0 and 1 were drawn, bjb goes from 1 to 2. bix is
+        ' undrawn one. For example, if frames 0 and 1 were drawn, Print人通口Row goes from 1 to 2. BetaPrintSheetNo is
         ' raised by one.
-        bjb = bjb + 1
-        bix = bix + 1
+        Print人通口Row = Print人通口Row + 1
+        BetaPrintSheetNo = BetaPrintSheetNo + 1
         g.Dispose()
     End Sub
 End Class

@@ -4,26 +4,26 @@ Partial Public Class betakiso
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' bik, bjf, bjg and bjl are the row indexes into Beta人通口, Beta接地圧, Betaスラブ and Beta基礎梁 that
+    ''' 人通口Row, 接地圧Row, スラブRow and 基礎梁Row are the row indexes into Beta人通口, Beta接地圧, Betaスラブ and Beta基礎梁 that
     ''' the closing handler compares against.
     ''' </summary>
-    Dim bik As Integer
+    Dim 人通口Row As Integer
     ''' <summary>
-    ''' bje selects which calculation the closing handler offers to update: 1 接地圧, 2 スラブ, 3 基礎梁, 4
+    ''' ActiveTabKind selects which calculation the closing handler offers to update: 1 接地圧, 2 スラブ, 3 基礎梁, 4
     ''' 荷重, 5 人通口. Any other value skips straight to the final prompt.
     ''' </summary>
-    Dim bjf As Integer
-    Dim bjg As Integer
-    Dim bjl As Integer
+    Dim 接地圧Row As Integer
+    Dim スラブRow As Integer
+    Dim 基礎梁Row As Integer
     ''' <summary>
-    ''' bjm is 0 to 3 for Radio基礎梁支持1 to 4. It keeps its last value while no support radio is
+    ''' 基礎梁支持No is 0 to 3 for Radio基礎梁支持1 to 4. It keeps its last value while no support radio is
     ''' checked.
     ''' </summary>
-    Dim bjm As Integer
+    Dim 基礎梁支持No As Integer
     ''' <summary>
-    ''' bjn is 0 for state A and 1 to 5 for states B to F.
+    ''' 基礎梁状態No is 0 for state A and 1 to 5 for states B to F.
     ''' </summary>
-    Dim bjn As Integer
+    Dim 基礎梁状態No As Integer
     Private Sub betakiso_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Const PreCaption As String = "情報を追加しない場合、ベタ基礎登録は解除されます"
 
@@ -50,40 +50,40 @@ Partial Public Class betakiso
 
         ' Values are compared with Val, so "1.0" and "1" count as equal. Declining the update does
         ' not stop the close; the final prompt still follows.
-        If bje = 1 Then '接地圧計算で登録された場合
-            If Val(Beta接地圧(bjf, 12)) <> Val(Label接地圧長期σ1.Text) Or
-               Val(Beta接地圧(bjf, 13)) <> Val(Label接地圧短期σ1.Text) Or
-               Val(Beta接地圧(bjf, 16)) <> Val(Label接地圧長期σ2.Text) Or
-               Val(Beta接地圧(bjf, 17)) <> Val(Label接地圧短期σ2.Text) Then
+        If ActiveTabKind = 1 Then '接地圧計算で登録された場合
+            If Val(Beta接地圧(接地圧Row, 12)) <> Val(Label接地圧長期σ1.Text) Or
+               Val(Beta接地圧(接地圧Row, 13)) <> Val(Label接地圧短期σ1.Text) Or
+               Val(Beta接地圧(接地圧Row, 16)) <> Val(Label接地圧長期σ2.Text) Or
+               Val(Beta接地圧(接地圧Row, 17)) <> Val(Label接地圧短期σ2.Text) Then
                 If MessageBox.Show("接地圧計算で登録しました。" & vbCrLf & "接地圧計算に内容を反映しますか？", "ベタ基礎登録", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
                     Settejia1()
                 End If
             End If
-        ElseIf bje = 2 Then '床組検討 床スラブ断面計算
-            If Val(Betaスラブ(bjg, 48)) <> Val(Labelスラブ断面計算1.Text) Or
-                Val(Betaスラブ(bjg, 49)) <> Val(Labelスラブ断面計算2.Text) Or
-                Val(Betaスラブ(bjg, 50)) <> Val(Labelスラブ断面計算3.Text) Or
-                Val(Betaスラブ(bjg, 51)) <> Val(Labelスラブ断面計算4.Text) Or
-                Val(Betaスラブ(bjg, 52)) <> Val(Textスラブ断面設計1.Text) Or
-                Val(Betaスラブ(bjg, 53)) <> Val(Textスラブ断面設計2.Text) Or
-                Val(Betaスラブ(bjg, 54)) <> Val(Textスラブ断面設計3.Text) Or
-                Val(Betaスラブ(bjg, 55)) <> Val(Textスラブ断面設計4.Text) Then
+        ElseIf ActiveTabKind = 2 Then '床組検討 床スラブ断面計算
+            If Val(Betaスラブ(スラブRow, 48)) <> Val(Labelスラブ断面計算1.Text) Or
+                Val(Betaスラブ(スラブRow, 49)) <> Val(Labelスラブ断面計算2.Text) Or
+                Val(Betaスラブ(スラブRow, 50)) <> Val(Labelスラブ断面計算3.Text) Or
+                Val(Betaスラブ(スラブRow, 51)) <> Val(Labelスラブ断面計算4.Text) Or
+                Val(Betaスラブ(スラブRow, 52)) <> Val(Textスラブ断面設計1.Text) Or
+                Val(Betaスラブ(スラブRow, 53)) <> Val(Textスラブ断面設計2.Text) Or
+                Val(Betaスラブ(スラブRow, 54)) <> Val(Textスラブ断面設計3.Text) Or
+                Val(Betaスラブ(スラブRow, 55)) <> Val(Textスラブ断面設計4.Text) Then
                 If MessageBox.Show("床組検討のスラブ断面計算で登録しました。" & vbCrLf & "スラブ断面計算に内容を反映しますか？", "ベタ基礎登録", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
                     Settejia2L()
                 End If
             End If
-        ElseIf bje = 3 Then '基礎梁断面計算
+        ElseIf ActiveTabKind = 3 Then '基礎梁断面計算
             ' The columns do not follow the control letters: 44 pairs with a, 45 with c, and 46
             ' with b. Keep this pairing when editing.
-            If Val(Beta基礎梁(bjl, 44)) <> Val(Text基礎梁主筋設計a.Text) Or
-                Val(Beta基礎梁(bjl, 45)) <> Val(Text基礎梁主筋設計c.Text) Or
-                Val(Beta基礎梁(bjl, 46)) <> Val(Text基礎梁主筋設計b.Text) Or
-                Val(Beta基礎梁(bjl, 60)) <> Val(Text基礎梁あばら筋設計.Text) Then
+            If Val(Beta基礎梁(基礎梁Row, 44)) <> Val(Text基礎梁主筋設計a.Text) Or
+                Val(Beta基礎梁(基礎梁Row, 45)) <> Val(Text基礎梁主筋設計c.Text) Or
+                Val(Beta基礎梁(基礎梁Row, 46)) <> Val(Text基礎梁主筋設計b.Text) Or
+                Val(Beta基礎梁(基礎梁Row, 60)) <> Val(Text基礎梁あばら筋設計.Text) Then
                 If MessageBox.Show("基礎梁断面計算で登録しました。" & vbCrLf & "基礎梁断面計算に内容を反映しますか？", "ベタ基礎登録", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
                     tal()
                 End If
             End If
-        ElseIf bje = 4 Then '荷重計算
+        ElseIf ActiveTabKind = 4 Then '荷重計算
             If Val(Beta水平荷重(63)) <> Val(Label水平採用Wh.Text) Then
                 If MessageBox.Show("採用荷重で登録しました。" & vbCrLf & "荷重計算に内容を反映しますか？", "ベタ基礎登録", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
                     ベタ基礎登録Chk = True
@@ -91,14 +91,14 @@ Partial Public Class betakiso
                     tab()
                 End If
             End If
-        ElseIf bje = 5 Then '人通口
+        ElseIf ActiveTabKind = 5 Then '人通口
             ' 符号 and 検討 are compared as exact text. The other fields are compared numerically.
-            If (Text人通口符号.Text <> Beta人通口(bik, 0)) _
-                Or (Val(Text人通口配筋距離1.Text) <> Val(Beta人通口(bik, 7))) _
-                Or (Val(Text人通口配筋本数1.Text) <> Val(Beta人通口(bik, 9))) _
-                Or (Val(Label人通口配筋断面積1.Text) <> Val(Beta人通口(bik, 13))) _
-                Or (Val(Label人通口配筋必要断面積1.Text) <> Val(Beta人通口(bik, 15))) _
-                Or (Label人通口配筋断面積検討1.Text <> Beta人通口(bik, 17)) Then
+            If (Text人通口符号.Text <> Beta人通口(人通口Row, 0)) _
+                Or (Val(Text人通口配筋距離1.Text) <> Val(Beta人通口(人通口Row, 7))) _
+                Or (Val(Text人通口配筋本数1.Text) <> Val(Beta人通口(人通口Row, 9))) _
+                Or (Val(Label人通口配筋断面積1.Text) <> Val(Beta人通口(人通口Row, 13))) _
+                Or (Val(Label人通口配筋必要断面積1.Text) <> Val(Beta人通口(人通口Row, 15))) _
+                Or (Label人通口配筋断面積検討1.Text <> Beta人通口(人通口Row, 17)) Then
                 If MessageBox.Show("人通口開口部補強で登録しました。" & vbCrLf & "人通口開口部補強に内容を反映しますか？", "ベタ基礎登録", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
                     人通口データ保存処理()
                 End If
@@ -138,22 +138,22 @@ Partial Public Class betakiso
         If Radio基礎梁支持1.Checked = True Then
             Radio基礎梁支持1.BackColor = Color.FromArgb(&HC0, &HFF, &HFF)
             Picture基礎梁支持10.Visible = True
-            bjm = 0
+            基礎梁支持No = 0
         ElseIf Radio基礎梁支持2.Checked = True Then
             Radio基礎梁支持2.BackColor = Color.FromArgb(&HC0, &HFF, &HFF)
             Picture基礎梁支持20.Visible = True
-            bjm = 1
+            基礎梁支持No = 1
         ElseIf Radio基礎梁支持3.Checked = True Then
             Radio基礎梁支持3.BackColor = Color.FromArgb(&HC0, &HFF, &HFF)
             Picture基礎梁支持30.Visible = True
-            bjm = 2
+            基礎梁支持No = 2
         ElseIf Radio基礎梁支持4.Checked = True Then
             Radio基礎梁支持4.BackColor = Color.FromArgb(&HC0, &HFF, &HFF)
             Picture基礎梁支持40.Visible = True
-            bjm = 3
+            基礎梁支持No = 3
         End If
-        If big = False Then
-            tao()
+        If 基礎梁Filling = False Then
+            Clear基礎梁AllResults()
         End If
     End Sub
     ''' <summary>
@@ -168,7 +168,7 @@ Partial Public Class betakiso
         Radio基礎梁状態E.BackColor = Color.FromKnownColor(KnownColor.Control)
         Radio基礎梁状態F.BackColor = Color.FromKnownColor(KnownColor.Control)
         ' State A leaves GroupBox16 disabled with no support radio checked. Re-checking radio 1
-        ' fires the support handler, so bjm becomes 0 before tao runs below.
+        ' fires the support handler, so 基礎梁支持No becomes 0 before Clear基礎梁AllResults runs below.
         If GroupBox16.Enabled = False Then
             Radio基礎梁支持1.Checked = True
             GroupBox16.Enabled = True
@@ -248,7 +248,7 @@ Partial Public Class betakiso
         If Radio基礎梁状態B.Checked = True Then
             Radio基礎梁状態B.BackColor = Color.FromArgb(&HC0, &HFF, &HFF)
             Label基礎梁状態.Text = "外周囲及び隣りに建物あり"
-            bjn = 1
+            基礎梁状態No = 1
             Check基礎梁同荷重.Visible = True
             Check基礎梁同荷重.Checked = True
             Label41.Visible = True
@@ -256,7 +256,7 @@ Partial Public Class betakiso
         ElseIf Radio基礎梁状態C.Checked = True Then
             Radio基礎梁状態C.BackColor = Color.FromArgb(&HC0, &HFF, &HFF)
             Label基礎梁状態.Text = "両側に建物あり"
-            bjn = 2
+            基礎梁状態No = 2
             Check基礎梁同荷重.Visible = True
             Check基礎梁同荷重.Checked = True
             Label41.Visible = True
@@ -264,7 +264,7 @@ Partial Public Class betakiso
         ElseIf Radio基礎梁状態D.Checked = True Then
             Radio基礎梁状態D.BackColor = Color.FromArgb(&HC0, &HFF, &HFF)
             Label基礎梁状態.Text = "片側に建物あり"
-            bjn = 3
+            基礎梁状態No = 3
             Check基礎梁同荷重.Visible = True
             Check基礎梁同荷重.Checked = True
             Label41.Visible = True
@@ -272,7 +272,7 @@ Partial Public Class betakiso
         ElseIf Radio基礎梁状態E.Checked = True Then
             Radio基礎梁状態E.BackColor = Color.FromArgb(&HC0, &HFF, &HFF)
             Label基礎梁状態.Text = "隣りに建物あり"
-            bjn = 4
+            基礎梁状態No = 4
             Text基礎梁荷重w2.Visible = False
             Text基礎梁寸法a2.Visible = False
             Label247.Visible = False
@@ -280,7 +280,7 @@ Partial Public Class betakiso
         ElseIf Radio基礎梁状態F.Checked = True Then
             Radio基礎梁状態F.BackColor = Color.FromArgb(&HC0, &HFF, &HFF)
             Label基礎梁状態.Text = "建物なし"
-            bjn = 5
+            基礎梁状態No = 5
             Text基礎梁荷重w2.Visible = False
             Text基礎梁寸法a2.Visible = False
             Label247.Visible = False
@@ -292,7 +292,7 @@ Partial Public Class betakiso
             Radio基礎直接入力.Checked = True
             GroupBox24.Enabled = True
             Label456.Visible = False
-            bjn = 0
+            基礎梁状態No = 0
             Label238.Visible = True
             Label232.Visible = True
             Label330.Visible = True
@@ -365,10 +365,10 @@ Partial Public Class betakiso
             Label296.Visible = True
             Label295.Visible = True
         End If
-        ' Because the handler runs for both the old and the new radio, tao can be called
+        ' Because the handler runs for both the old and the new radio, Clear基礎梁AllResults can be called
         ' twice per switch.
-        If big = False Then
-            tao()
+        If 基礎梁Filling = False Then
+            Clear基礎梁AllResults()
         End If
     End Sub
     Private Sub Radio水平建物形式1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio水平建物形式2.CheckedChanged, Radio水平建物形式1.CheckedChanged

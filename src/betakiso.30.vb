@@ -3,13 +3,13 @@ Imports System.Math
 Partial Public Class betakiso
     Inherits System.Windows.Forms.Form
     '基礎印刷関連
-    Dim bip As Integer
-    Dim bir As Integer
-    Dim bis As Integer
-    Dim bit
-    Dim biu As Integer
-    Dim biv As Integer
-    Dim bjc As Integer
+    Dim BetaPrintSectionNo As Integer
+    Dim PrintableXmm As Integer
+    Dim PrintableYmm As Integer
+    Dim PrintCopies
+    Dim PrintableWidthMm As Integer
+    Dim PrintableHeightMm As Integer
+    Dim BetaPrintPageNo As Integer
 
     Private Sub 基礎印刷Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button印刷.Click
         Dim i As Integer
@@ -53,22 +53,22 @@ Partial Public Class betakiso
         End If
         ' The page and row counters are reset on every press, so each run starts again from page
         ' 0.
-        bip = 0
-        bix = 1
-        bjc = 0
+        BetaPrintSectionNo = 0
+        BetaPrintSheetNo = 1
+        BetaPrintPageNo = 0
         biy = 0 '計算書基礎１３行目
-        biz = 0 '計算書基礎２９行目
+        PrintスラブRow = 0 '計算書基礎２９行目
         bja = 0 '帳票壁量集計表　１行目
-        bjb = 0 '帳票壁量集計表　１２行目
+        Print人通口Row = 0 '帳票壁量集計表　１２行目
         ma.mh.ベタ基礎印刷NO = 0
         ma.mh.ベタ基礎印刷頁 = 0
         ' Val gives 0 for blank or non-numeric text, so an empty, zero or negative copy count is
         ' reset to 1.
         If Val(Numeric部数.Text) < 1 Then
             Numeric部数.Text = 1
-            bit = 1
+            PrintCopies = 1
         Else
-            bit = Val(Numeric部数.Text)
+            PrintCopies = Val(Numeric部数.Text)
         End If
         ma.mh.Pinsatu = Trim(プリンター選択Combo.Text)
         ma.mh.Pinsatu2 = 給紙選択Combo.Text
@@ -134,15 +134,15 @@ Partial Public Class betakiso
                 Exit Sub
             End If
             PrintDocument1.DefaultPageSettings.PaperSize = 用紙選択List.SelectedItem
-            bir = 0
-            bis = 0
+            PrintableXmm = 0
+            PrintableYmm = 0
             ' PrintableArea is in hundredths of an inch, so multiplying by 0.254 gives
             ' millimetres. For example, an X of 25 becomes 6.35 and rounds to 6, and a Width of
             ' 827 becomes 210.058 and rounds to 210.
-            bir = Round(PrintDocument1.DefaultPageSettings.PrintableArea.X * 0.254, 0)
-            bis = Round(PrintDocument1.DefaultPageSettings.PrintableArea.Y * 0.254, 0)
-            biu = Round(PrintDocument1.DefaultPageSettings.PrintableArea.Width * 0.254, 0)
-            biv = Round(PrintDocument1.DefaultPageSettings.PrintableArea.Height * 0.254, 0)
+            PrintableXmm = Round(PrintDocument1.DefaultPageSettings.PrintableArea.X * 0.254, 0)
+            PrintableYmm = Round(PrintDocument1.DefaultPageSettings.PrintableArea.Y * 0.254, 0)
+            PrintableWidthMm = Round(PrintDocument1.DefaultPageSettings.PrintableArea.Width * 0.254, 0)
+            PrintableHeightMm = Round(PrintDocument1.DefaultPageSettings.PrintableArea.Height * 0.254, 0)
         Else
             If 用紙選択List.Items.Count > 0 Then
                 For i = 0 To 用紙選択List.Items.Count - 1
@@ -160,18 +160,18 @@ Partial Public Class betakiso
                 Exit Sub
             End If
             PrintDocument1.DefaultPageSettings.PaperSize = 用紙選択List.SelectedItem
-            bir = 0
-            bis = 0
-            bir = Round(PrintDocument1.DefaultPageSettings.PrintableArea.X * 0.254, 0)
-            bis = Round(PrintDocument1.DefaultPageSettings.PrintableArea.Y * 0.254, 0)
-            biu = Round(PrintDocument1.DefaultPageSettings.PrintableArea.Width * 0.254, 0)
-            biv = Round(PrintDocument1.DefaultPageSettings.PrintableArea.Height * 0.254, 0)
+            PrintableXmm = 0
+            PrintableYmm = 0
+            PrintableXmm = Round(PrintDocument1.DefaultPageSettings.PrintableArea.X * 0.254, 0)
+            PrintableYmm = Round(PrintDocument1.DefaultPageSettings.PrintableArea.Y * 0.254, 0)
+            PrintableWidthMm = Round(PrintDocument1.DefaultPageSettings.PrintableArea.Width * 0.254, 0)
+            PrintableHeightMm = Round(PrintDocument1.DefaultPageSettings.PrintableArea.Height * 0.254, 0)
         End If
-        ma.mh.ベタ基礎印刷PrWidth = biu
-        ma.mh.ベタ基礎印刷PrHeight = biv
-        ma.mh.ベタ基礎印刷PrOffsetX = bir
-        ma.mh.ベタ基礎印刷PrOffsetY = bis
-        PrintDocument1.PrinterSettings.Copies = bit
+        ma.mh.ベタ基礎印刷PrWidth = PrintableWidthMm
+        ma.mh.ベタ基礎印刷PrHeight = PrintableHeightMm
+        ma.mh.ベタ基礎印刷PrOffsetX = PrintableXmm
+        ma.mh.ベタ基礎印刷PrOffsetY = PrintableYmm
+        PrintDocument1.PrinterSettings.Copies = PrintCopies
         ' This paper size comes from the entry the name search selected in 用紙選択List. The margins
         ' above were read after the same size was set.
         PrintDocument1.DefaultPageSettings.PaperSize = 用紙選択List.SelectedItem
@@ -181,7 +181,7 @@ Partial Public Class betakiso
             PrintDocument1.DefaultPageSettings.PaperSource = 給紙SUBList.SelectedItem
         End If
         PrintDocument1.DocumentName = ma.ml.Σε()
-        biq = True
+        PrintMarginsSet = True
         ' The printer and tray are saved to slots 60 and 401 only after every check above has
         ' passed.
         ma.mh.KankyoSettei(60) = Trim(プリンター選択Combo.Text)
@@ -321,9 +321,9 @@ ERRJUMP:
             Text基礎梁床荷重2.BackColor = Color.FromArgb(192, 255, 192)
         End If
 
-        ' While big is True, the fields are set without calling tao().
-        If big = True Then Exit Sub
-        tao()
+        ' While 基礎梁Filling is True, the fields are set without calling Clear基礎梁AllResults().
+        If 基礎梁Filling = True Then Exit Sub
+        Clear基礎梁AllResults()
     End Sub
 
 End Class

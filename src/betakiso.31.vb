@@ -64,9 +64,9 @@ Partial Public Class betakiso
             End If
         End If
 
-        ' While big is set, the results are filled in but tao is not run.
-        If big = True Then Exit Sub
-        tao()
+        ' While 基礎梁Filling is set, the results are filled in but Clear基礎梁AllResults is not run.
+        If 基礎梁Filling = True Then Exit Sub
+        Clear基礎梁AllResults()
     End Sub
     Private Sub Button水平スラブ辺長複写_Click(sender As System.Object, e As System.EventArgs) Handles Button水平スラブ辺長複写.Click
 
@@ -115,7 +115,7 @@ Partial Public Class betakiso
         Label水平スラブZ1.Text = ""
         Label水平スラブZ2.Text = ""
 
-        If bih = True Then Exit Sub
+        If 水平荷重Filling = True Then Exit Sub
         風圧地震クリア()
     End Sub
 

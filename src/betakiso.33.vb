@@ -56,25 +56,25 @@ Partial Public Class betakiso
         End If
     End Sub
     Private Sub Combo基礎梁主筋強度_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Combo基礎梁主筋強度.SelectedIndexChanged, Combo基礎梁STP筋強度.SelectedIndexChanged, Combo基礎梁Fc.SelectedIndexChanged
-        If big = False Then tao()
+        If 基礎梁Filling = False Then Clear基礎梁AllResults()
     End Sub
     Private Sub Text基礎梁寸法_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text基礎梁寸法.TextChanged, Text基礎梁寸法a1.TextChanged, Text基礎梁寸法a2.TextChanged, Text基礎梁寸法a3.TextChanged, Text基礎梁寸法L3.TextChanged, Text基礎梁高.TextChanged, Text基礎梁巾.TextChanged, Text基礎梁荷重w3.TextChanged, Text基礎梁荷重w2.TextChanged, Text基礎梁荷重w1.TextChanged
-        If big = False Then tao()
+        If 基礎梁Filling = False Then Clear基礎梁AllResults()
     End Sub
     Private Sub Text接地圧_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text接地圧上屋重量1.TextChanged, Text接地圧上屋重量2.TextChanged, Text接地圧スラブ厚.TextChanged, Text許容支持力度.TextChanged
-        If bie = False Then taa()
+        If 接地圧Filling = False Then Clear接地圧Results()
     End Sub
     Private Sub Textスラブ断面三_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Textスラブ断面短辺長.TextChanged, Textスラブ断面長辺長.TextChanged, Textスラブ断面厚.TextChanged
-        If bif = False Then szw()
+        If スラブ断面Filling = False Then ClearスラブAllResults()
     End Sub
     Private Sub Text係数_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text係数My2.TextChanged, Text係数My1.TextChanged, Text係数Mx2.TextChanged, Text係数Mx1.TextChanged, Textスラブ断面WL.TextChanged, Textスラブ断面Wh.TextChanged
-        If bif = False Then szy()
+        If スラブ断面Filling = False Then ClearスラブMomentOnward()
     End Sub
     Private Sub Comboスラブ断面鉄筋強度_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Comboスラブ断面鉄筋強度.SelectedIndexChanged, Comboスラブ断面Fc.SelectedIndexChanged
-        If bif = False Then szy()
+        If スラブ断面Filling = False Then ClearスラブMomentOnward()
     End Sub
     Private Sub Text水平スラブL2_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text水平スラブL21.TextChanged, Text水平スラブL22.TextChanged
-        If bih = False Then
+        If 水平荷重Filling = False Then
             ' These Z results are blanked before 風圧地震クリア() runs on the new span.
             Label水平スラブZ1.Text = ""
             Label水平スラブZ2.Text = ""
@@ -82,7 +82,7 @@ Partial Public Class betakiso
         End If
     End Sub
     Private Sub Text建物h0_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text水平建物H.TextChanged, Text水平建物h0.TextChanged, Text水平建物h1.TextChanged, Text水平建物h4.TextChanged, Text水平建物h3.TextChanged
-        If bih = False Then
+        If 水平荷重Filling = False Then
             Label水平建物Σh.Text = ""
             風圧地震クリア()
         End If
@@ -119,9 +119,9 @@ Partial Public Class betakiso
         End If
     End Sub
     Private Sub Text基礎梁主筋設計_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text基礎梁主筋設計c.TextChanged, Text基礎梁主筋設計b.TextChanged, Text基礎梁主筋設計a.TextChanged
-        ' Not gated by big, so this recalculates even while the other beam handlers are
+        ' Not gated by 基礎梁Filling, so this recalculates even while the other beam handlers are
         ' suppressed.
-        tar()
+        Clear基礎梁せん断Results()
     End Sub
     'スラブ短辺P1-4
     Private Sub Buttonスラブ短辺P1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Buttonスラブ短辺P1.Click, Buttonスラブ短辺P2.Click, Buttonスラブ短辺P3.Click, Buttonスラブ短辺P4.Click
@@ -248,7 +248,7 @@ Partial Public Class betakiso
     ''' <summary>
     ''' Clears the ground-pressure results, which no longer match the changed inputs.
     ''' </summary>
-    Private Sub taa()
+    Private Sub Clear接地圧Results()
         Label接地圧基礎重量.Text = ""
         Label接地圧重量合計1.Text = ""
         Label接地圧重量合計2.Text = ""

@@ -126,20 +126,20 @@ Partial Public Class betakiso
         Radio接地圧5.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
         Radio接地圧6.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 
-        ' When bim is set, this one call skips the save prompt and clears the flag.
-        If bim = True Then
-            bim = False
+        ' When SkipNextSavePrompt is set, this one call skips the save prompt and clears the flag.
+        If SkipNextSavePrompt = True Then
+            SkipNextSavePrompt = False
         Else
-            ' The first call only sets bhs, so no save prompt appears before any case has been
+            ' The first call only sets 接地圧RadioFirstDone, so no save prompt appears before any case has been
             ' shown.
-            If bhs = 0 Then
-                bhs = 1
-            ElseIf bil = False And bin = 1 Then
-                ' This runs before bjf and the labels are reloaded below, so it compares the case
+            If 接地圧RadioFirstDone = 0 Then
+                接地圧RadioFirstDone = 1
+            ElseIf bil = False And RadioEventParity = 1 Then
+                ' This runs before 接地圧Row and the labels are reloaded below, so it compares the case
                 ' being left (its stored columns 12, 13, 16 and 17) with the σ labels still on
                 ' screen. Val makes "1.50" equal "1.5" and a blank equal "0", so only a numeric
                 ' change prompts a save.
-                If (Val(ma.mh.Beta接地圧(bjf, 12)) <> Val(Label接地圧長期σ1.Text)) Or (Val(ma.mh.Beta接地圧(bjf, 13)) <> Val(Label接地圧短期σ1.Text)) Or (Val(ma.mh.Beta接地圧(bjf, 16)) <> Val(Label接地圧長期σ2.Text)) Or (Val(ma.mh.Beta接地圧(bjf, 17)) <> Val(Label接地圧短期σ2.Text)) Then
+                If (Val(ma.mh.Beta接地圧(接地圧Row, 12)) <> Val(Label接地圧長期σ1.Text)) Or (Val(ma.mh.Beta接地圧(接地圧Row, 13)) <> Val(Label接地圧短期σ1.Text)) Or (Val(ma.mh.Beta接地圧(接地圧Row, 16)) <> Val(Label接地圧長期σ2.Text)) Or (Val(ma.mh.Beta接地圧(接地圧Row, 17)) <> Val(Label接地圧短期σ2.Text)) Then
                     If MessageBox.Show(ml.Τѓ(), ml.kfm(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.Yes Then
                         Settejia1()
                     End If
@@ -148,40 +148,40 @@ Partial Public Class betakiso
 
         End If
 
-        ' bie stays True while the fields are being reloaded and is reset at the end. The GoTo
+        ' 接地圧Filling stays True while the fields are being reloaded and is reset at the end. The GoTo
         ' jumps below all land before that reset.
-        bie = True
+        接地圧Filling = True
 
-        ' If no radio button is checked, bjf keeps its previous value and that case is reloaded.
+        ' If no radio button is checked, 接地圧Row keeps its previous value and that case is reloaded.
         If Radio接地圧1.Checked = True Then
             Radio接地圧1.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
-            bjf = 0
+            接地圧Row = 0
         ElseIf Radio接地圧2.Checked = True Then
             Radio接地圧2.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
-            bjf = 1
+            接地圧Row = 1
         ElseIf Radio接地圧3.Checked = True Then
             Radio接地圧3.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
-            bjf = 2
+            接地圧Row = 2
         ElseIf Radio接地圧4.Checked = True Then
             Radio接地圧4.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
-            bjf = 3
+            接地圧Row = 3
         ElseIf Radio接地圧5.Checked = True Then
             Radio接地圧5.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
-            bjf = 4
+            接地圧Row = 4
         ElseIf Radio接地圧6.Checked = True Then
             Radio接地圧6.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
-            bjf = 5
+            接地圧Row = 5
         End If
 
         ' Each column 0 to 19 of the selected row fills one field below.
-        Text接地圧スラブ符号.Text = ma.mh.Beta接地圧(bjf, 0)
+        Text接地圧スラブ符号.Text = ma.mh.Beta接地圧(接地圧Row, 0)
         ' A stored value of 0 or blank falls back to KankyoSettei(134).
-        If Val(ma.mh.Beta接地圧(bjf, 1)) = 0 Then
+        If Val(ma.mh.Beta接地圧(接地圧Row, 1)) = 0 Then
             Text許容支持力度.Text = ma.mh.KankyoSettei(134)
         Else
-            Text許容支持力度.Text = ma.mh.Beta接地圧(bjf, 1)
+            Text許容支持力度.Text = ma.mh.Beta接地圧(接地圧Row, 1)
         End If
-        If ma.mh.Beta接地圧(bjf, 2) = ml.mxc() Then
+        If ma.mh.Beta接地圧(接地圧Row, 2) = ml.mxc() Then
             ' Setting the opposite value first makes CheckedChanged fire even when the box already
             ' holds the target state, so its handler always runs for the loaded case.
             Check短期接地圧検討.Checked = False
@@ -191,31 +191,31 @@ Partial Public Class betakiso
             Check短期接地圧検討.Checked = False
         End If
         ' Zero or blank weights are shown as an empty box rather than a formatted zero.
-        If Val(ma.mh.Beta接地圧(bjf, 3)) = 0 Then
+        If Val(ma.mh.Beta接地圧(接地圧Row, 3)) = 0 Then
             Text接地圧上屋重量1.Text = ""
         Else
-            Text接地圧上屋重量1.Text = Format(Val(ma.mh.Beta接地圧(bjf, 3)), ml.kfa())
+            Text接地圧上屋重量1.Text = Format(Val(ma.mh.Beta接地圧(接地圧Row, 3)), ml.kfa())
         End If
-        If Val(ma.mh.Beta接地圧(bjf, 4)) = 0 Then
+        If Val(ma.mh.Beta接地圧(接地圧Row, 4)) = 0 Then
             Text接地圧上屋重量2.Text = ""
         Else
-            Text接地圧上屋重量2.Text = Format(Val(ma.mh.Beta接地圧(bjf, 4)), ml.kfa())
+            Text接地圧上屋重量2.Text = Format(Val(ma.mh.Beta接地圧(接地圧Row, 4)), ml.kfa())
         End If
-        Label接地圧基礎重量.Text = ma.mh.Beta接地圧(bjf, 5)
-        Text接地圧スラブ厚.Text = ma.mh.Beta接地圧(bjf, 6)
-        Label接地圧重量合計1.Text = ma.mh.Beta接地圧(bjf, 7)
-        Label接地圧重量合計2.Text = ma.mh.Beta接地圧(bjf, 8)
-        Label接地圧Whe.Text = ma.mh.Beta接地圧(bjf, 9)
-        Label接地圧Whw.Text = ma.mh.Beta接地圧(bjf, 10)
-        Label接地圧Wh.Text = ma.mh.Beta接地圧(bjf, 11)
-        Label接地圧長期σ1.Text = ma.mh.Beta接地圧(bjf, 12)
-        Label接地圧短期σ1.Text = ma.mh.Beta接地圧(bjf, 13)
-        Label長期接地圧検討1.Text = ma.mh.Beta接地圧(bjf, 14)
-        Label短期接地圧検討1.Text = ma.mh.Beta接地圧(bjf, 15)
-        Label接地圧長期σ2.Text = ma.mh.Beta接地圧(bjf, 16)
-        Label接地圧短期σ2.Text = ma.mh.Beta接地圧(bjf, 17)
-        Label長期接地圧検討2.Text = ma.mh.Beta接地圧(bjf, 18)
-        Label短期接地圧検討2.Text = ma.mh.Beta接地圧(bjf, 19)
+        Label接地圧基礎重量.Text = ma.mh.Beta接地圧(接地圧Row, 5)
+        Text接地圧スラブ厚.Text = ma.mh.Beta接地圧(接地圧Row, 6)
+        Label接地圧重量合計1.Text = ma.mh.Beta接地圧(接地圧Row, 7)
+        Label接地圧重量合計2.Text = ma.mh.Beta接地圧(接地圧Row, 8)
+        Label接地圧Whe.Text = ma.mh.Beta接地圧(接地圧Row, 9)
+        Label接地圧Whw.Text = ma.mh.Beta接地圧(接地圧Row, 10)
+        Label接地圧Wh.Text = ma.mh.Beta接地圧(接地圧Row, 11)
+        Label接地圧長期σ1.Text = ma.mh.Beta接地圧(接地圧Row, 12)
+        Label接地圧短期σ1.Text = ma.mh.Beta接地圧(接地圧Row, 13)
+        Label長期接地圧検討1.Text = ma.mh.Beta接地圧(接地圧Row, 14)
+        Label短期接地圧検討1.Text = ma.mh.Beta接地圧(接地圧Row, 15)
+        Label接地圧長期σ2.Text = ma.mh.Beta接地圧(接地圧Row, 16)
+        Label接地圧短期σ2.Text = ma.mh.Beta接地圧(接地圧Row, 17)
+        Label長期接地圧検討2.Text = ma.mh.Beta接地圧(接地圧Row, 18)
+        Label短期接地圧検討2.Text = ma.mh.Beta接地圧(接地圧Row, 19)
         ' The second σ pair is blanked when Kaidate is 0. It is also blanked when Kaidate is 1 and
         ' both floor-area fields of the active main-form set are equal. KeisanHoho = 11 together
         ' with 建物重量選択Chk selects the 地耐力 set, otherwise the 簡地耐力 set, as in the checks below.
@@ -235,11 +235,11 @@ Partial Public Class betakiso
 
         End If
 
-        ' While bil is False, bin alternates between 0 and 1 on each call. The mismatch checks
-        ' below run on every other call, and the save prompt above runs only when bin is 1.
+        ' While bil is False, RadioEventParity alternates between 0 and 1 on each call. The mismatch checks
+        ' below run on every other call, and the save prompt above runs only when RadioEventParity is 1.
         If bil = False Then
-            If bin = 0 Then
-                bin = 1
+            If RadioEventParity = 0 Then
+                RadioEventParity = 1
                 If ma.mh.KeisanHoho = 11 And ma.mh.建物重量選択Chk = True Then
                     If ma.mh.Kaidate = 0 Then
                         ' A weight is compared only when both it and the main-form value are above
@@ -299,32 +299,32 @@ label_14:
                 Label接地圧基礎重量.Text = ""
                 Label接地圧重量合計1.Text = ""
                 Label接地圧重量合計2.Text = ""
-                ma.mh.Beta接地圧(bjf, 3) = ""
-                ma.mh.Beta接地圧(bjf, 4) = ""
-                ma.mh.Beta接地圧(bjf, 5) = ""
-                ma.mh.Beta接地圧(bjf, 7) = ""
-                ma.mh.Beta接地圧(bjf, 8) = ""
+                ma.mh.Beta接地圧(接地圧Row, 3) = ""
+                ma.mh.Beta接地圧(接地圧Row, 4) = ""
+                ma.mh.Beta接地圧(接地圧Row, 5) = ""
+                ma.mh.Beta接地圧(接地圧Row, 7) = ""
+                ma.mh.Beta接地圧(接地圧Row, 8) = ""
 label_15:
                 ' This runs whether or not the weights were just cleared. Both loads must be above
                 ' zero, so a blank or zero on either side never warns. On a mismatch, columns 9 to
                 ' 11 are cleared.
-                If (ma.mh.Beta接地圧(bjf, 2) = ml.mxc()) And (Val(ma.mh.Beta水平荷重(63)) > 0) And (Val(ma.mh.Beta接地圧(bjf, 11)) > 0) Then
-                    If Val(ma.mh.Beta水平荷重(63)) <> Val(ma.mh.Beta接地圧(bjf, 11)) Then
+                If (ma.mh.Beta接地圧(接地圧Row, 2) = ml.mxc()) And (Val(ma.mh.Beta水平荷重(63)) > 0) And (Val(ma.mh.Beta接地圧(接地圧Row, 11)) > 0) Then
+                    If Val(ma.mh.Beta水平荷重(63)) <> Val(ma.mh.Beta接地圧(接地圧Row, 11)) Then
                         MessageBox.Show(ml.Τњ(), ml.ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                         Label接地圧Whe.Text = ""
                         Label接地圧Whw.Text = ""
                         Label接地圧Wh.Text = ""
-                        ma.mh.Beta接地圧(bjf, 9) = ""
-                        ma.mh.Beta接地圧(bjf, 10) = ""
-                        ma.mh.Beta接地圧(bjf, 11) = ""
+                        ma.mh.Beta接地圧(接地圧Row, 9) = ""
+                        ma.mh.Beta接地圧(接地圧Row, 10) = ""
+                        ma.mh.Beta接地圧(接地圧Row, 11) = ""
                     End If
                 End If
             Else
-                bin = 0
+                RadioEventParity = 0
             End If
         End If
 
-        bie = False
+        接地圧Filling = False
 
     End Sub
 

@@ -2,7 +2,7 @@ Partial Public Class betakiso
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' When True, the handler shows no method prompt and does not call szw.
+    ''' When True, the handler shows no method prompt and does not call ClearスラブAllResults.
     ''' </summary>
     Dim ma6a As Boolean
     ''' <summary>
@@ -25,7 +25,7 @@ Partial Public Class betakiso
     ''' fields, labels and diagram lines back to a common default, then applies the checked
     ''' condition, so nothing from the previous condition is left behind.
     ''' </summary>
-    Private Sub __n19581e27de7ced00ff1ce50b(ByVal sender As Object, ByVal e As System.EventArgs) Handles Radioスラブ条件10.CheckedChanged, Radioスラブ条件9.CheckedChanged, Radioスラブ条件7.CheckedChanged, Radioスラブ条件6.CheckedChanged, Radioスラブ条件5.CheckedChanged, Radioスラブ条件4.CheckedChanged, Radioスラブ条件3.CheckedChanged, Radioスラブ条件2.CheckedChanged, Radioスラブ条件1.CheckedChanged, Radioスラブ条件8.CheckedChanged
+    Private Sub Radioスラブ条件10_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Radioスラブ条件10.CheckedChanged, Radioスラブ条件9.CheckedChanged, Radioスラブ条件7.CheckedChanged, Radioスラブ条件6.CheckedChanged, Radioスラブ条件5.CheckedChanged, Radioスラブ条件4.CheckedChanged, Radioスラブ条件3.CheckedChanged, Radioスラブ条件2.CheckedChanged, Radioスラブ条件1.CheckedChanged, Radioスラブ条件8.CheckedChanged
         ' Switching between buttons raises CheckedChanged on both the old and the new button. The
         ' first call does the work and sets the flag, and this call consumes it. A change that
         ' raises only one event leaves the flag set, so the next event is the one skipped.
@@ -464,7 +464,7 @@ Partial Public Class betakiso
         tmp_spcd2 = 1
         ' Recalculation runs only when ma6a is False, the same condition that allows the prompt.
         If Not ma6a Then
-            szw()
+            ClearスラブAllResults()
         End If
 
     End Sub

@@ -1,17 +1,17 @@
 Partial Public Class betakiso
     Inherits System.Windows.Forms.Form
 
-    Private bjh As Integer
+    Private スラブ計算条件 As Integer
     ''' <summary>
     ''' Toggled by each confirmed switch for conditions 2, 3, 5 and 6. It also selects which
     ''' confirmation prompt is shown.
     ''' </summary>
-    Private bjj As Boolean
+    Private スラブ公式図表Switched As Boolean
 
     Private Sub Buttonスラブ公式図表切替_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Buttonスラブ公式図表切替.Click
-        ' The confirmation text depends on the current bjj state. Answering No exits before any
+        ' The confirmation text depends on the current スラブ公式図表Switched state. Answering No exits before any
         ' control is touched, so the form is left exactly as it was.
-        If Not bjj Then
+        If Not スラブ公式図表Switched Then
             If MessageBox.Show(ma.ml.Υϋ(), ma.ml.kfm(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> Windows.Forms.DialogResult.Yes Then
                 Exit Sub
             End If
@@ -43,18 +43,18 @@ Partial Public Class betakiso
         LineShape84.EndPoint = New System.Drawing.Point(740, 310)
         LineShape56.StartPoint = New System.Drawing.Point(460, 340)
         LineShape56.EndPoint = New System.Drawing.Point(460, 490)
-        ' Only conditions 2, 3, 5 and 6 flip bjj and set bjh; with condition 1 or 4 checked, only
-        ' the shared reset above applies and bjj keeps its value.
+        ' Only conditions 2, 3, 5 and 6 flip スラブ公式図表Switched and set スラブ計算条件; with condition 1 or 4 checked, only
+        ' the shared reset above applies and スラブ公式図表Switched keeps its value.
         If Radioスラブ条件1.Checked = True Then
         ElseIf Radioスラブ条件2.Checked = True Then
             Radioスラブ条件2.BackColor = System.Drawing.Color.FromArgb((CType(192, Integer)), (CType(255, Integer)), (CType(255, Integer)))
-            ' bjh is one less than the condition number: 2→1, 3→2, 5→4, 6→5.
-            bjh = 1
+            ' スラブ計算条件 is one less than the condition number: 2→1, 3→2, 5→4, 6→5.
+            スラブ計算条件 = 1
             Labelスラブ断面支持.Text = ma.ml.ΥΒ()
-            ' The first confirmed switch sets bjj, hides Wx1, Wx3 and Wx4, and shows the single
+            ' The first confirmed switch sets スラブ公式図表Switched, hides Wx1, Wx3 and Wx4, and shows the single
             ' short-side label. The next switch takes the Else path and restores them.
-            If Not bjj Then
-                bjj = True
+            If Not スラブ公式図表Switched Then
+                スラブ公式図表Switched = True
                 Labelスラブ断面長Wx1.Visible = False
                 Labelスラブ断面長Wx3.Visible = False
                 Labelスラブ断面長Wx4.Visible = False
@@ -71,7 +71,7 @@ Partial Public Class betakiso
                 LineShape56.StartPoint = New System.Drawing.Point(460, 310)
                 LineShape56.EndPoint = New System.Drawing.Point(460, 490)
             Else
-                bjj = False
+                スラブ公式図表Switched = False
                 ' GroupBox26 was disabled by the shared reset, so it is enabled again only on this
                 ' path.
                 GroupBox26.Enabled = True
@@ -86,10 +86,10 @@ Partial Public Class betakiso
             End If
         ElseIf Radioスラブ条件3.Checked = True Then
             Radioスラブ条件3.BackColor = System.Drawing.Color.FromArgb((CType(192, Integer)), (CType(255, Integer)), (CType(255, Integer)))
-            bjh = 2
+            スラブ計算条件 = 2
             Labelスラブ断面支持.Text = ma.ml.ΥΓ()
-            If Not bjj Then
-                bjj = True
+            If Not スラブ公式図表Switched Then
+                スラブ公式図表Switched = True
                 Labelスラブ断面長Wx1.Visible = False
                 Labelスラブ断面長Wx3.Visible = False
                 Labelスラブ断面長Wx4.Visible = False
@@ -103,7 +103,7 @@ Partial Public Class betakiso
                 LineShape56.StartPoint = New System.Drawing.Point(460, 310)
                 LineShape56.EndPoint = New System.Drawing.Point(460, 490)
             Else
-                bjj = False
+                スラブ公式図表Switched = False
                 GroupBox26.Enabled = True
                 Label係数My2.Text = ma.ml.ΥЄ()
                 Label168.Text = ma.ml.ΥЅ()
@@ -116,14 +116,14 @@ Partial Public Class betakiso
         ElseIf Radioスラブ条件4.Checked = True Then
         ElseIf Radioスラブ条件5.Checked = True Then
             Radioスラブ条件5.BackColor = System.Drawing.Color.FromArgb((CType(192, Integer)), (CType(255, Integer)), (CType(255, Integer)))
-            bjh = 4
+            スラブ計算条件 = 4
             Labelスラブ断面支持.Text = ma.ml.ΥΕ()
             ' For condition 5, the Mx1 coefficient is cleared and hidden in both states. The
             ' restore path below also keeps Wx1 hidden.
             Label係数Mx1.Text = ""
             Text係数Mx1.Visible = False
-            If Not bjj Then
-                bjj = True
+            If Not スラブ公式図表Switched Then
+                スラブ公式図表Switched = True
                 Labelスラブ断面長Wx1.Visible = False
                 Labelスラブ断面長Wx3.Visible = False
                 Labelスラブ断面長Wx4.Visible = False
@@ -137,7 +137,7 @@ Partial Public Class betakiso
                 LineShape56.StartPoint = New System.Drawing.Point(460, 310)
                 LineShape56.EndPoint = New System.Drawing.Point(460, 490)
             Else
-                bjj = False
+                スラブ公式図表Switched = False
                 GroupBox26.Enabled = True
                 Label168.Text = ma.ml.ΥЅ()
                 Labelスラブ断面長Wx1.Visible = False
@@ -148,14 +148,14 @@ Partial Public Class betakiso
             End If
         ElseIf Radioスラブ条件6.Checked = True Then
             Radioスラブ条件6.BackColor = System.Drawing.Color.FromArgb((CType(192, Integer)), (CType(255, Integer)), (CType(255, Integer)))
-            bjh = 5
+            スラブ計算条件 = 5
             Labelスラブ断面支持.Text = ma.ml.ΥΖ()
             ' For condition 6, the My1 coefficient is cleared and hidden in both states. The
             ' restore path below also keeps Wx3 hidden.
             Label係数My1.Text = ""
             Text係数My1.Visible = False
-            If Not bjj Then
-                bjj = True
+            If Not スラブ公式図表Switched Then
+                スラブ公式図表Switched = True
                 Labelスラブ断面長Wx1.Visible = False
                 Labelスラブ断面長Wx3.Visible = False
                 Labelスラブ断面長Wx4.Visible = False
@@ -169,7 +169,7 @@ Partial Public Class betakiso
                 LineShape56.StartPoint = New System.Drawing.Point(460, 310)
                 LineShape56.EndPoint = New System.Drawing.Point(460, 490)
             Else
-                bjj = False
+                スラブ公式図表Switched = False
                 GroupBox26.Enabled = True
                 Label係数My2.Text = ma.ml.ΥІ()
                 Label168.Text = ma.ml.ΥЅ()
@@ -180,9 +180,9 @@ Partial Public Class betakiso
                 Labelスラブ断面短Wx.Visible = False
             End If
         End If
-        ' Earlier section results are cleared after every confirmed switch unless bif is True.
-        If Not bif Then
-            szz()
+        ' Earlier section results are cleared after every confirmed switch unless スラブ断面Filling is True.
+        If Not スラブ断面Filling Then
+            ClearスラブDjAndMomentOnward()
         End If
     End Sub
 
@@ -199,10 +199,10 @@ Partial Public Class betakiso
     End Sub
 
     ''' <summary>
-    ''' This is the widest reset. Unlike szz, it also clears the thickness judgement, the short and
+    ''' This is the widest reset. Unlike ClearスラブDjAndMomentOnward, it also clears the thickness judgement, the short and
     ''' long side lengths, and the thickness.
     ''' </summary>
-    Private Sub szw()
+    Private Sub ClearスラブAllResults()
         Labelスラブ厚判定1.Text = ""
         Labelスラブ断面短辺長.Text = ""
         Labelスラブ断面長辺長.Text = ""
@@ -251,7 +251,7 @@ Partial Public Class betakiso
     ''' Clears only the calculation labels and design text boxes, and leaves inputs and moments in
     ''' place.
     ''' </summary>
-    Private Sub szx()
+    Private Sub ClearスラブDesignResults()
         Labelスラブ断面計算1.Text = ""
         Labelスラブ断面計算2.Text = ""
         Labelスラブ断面計算3.Text = ""
@@ -265,7 +265,7 @@ Partial Public Class betakiso
     ''' <summary>
     ''' Clears everything from the long-side moments onward, but keeps the d and j fields.
     ''' </summary>
-    Private Sub szy()
+    Private Sub ClearスラブMomentOnward()
         Labelスラブ断面長M1.Text = ""
         Labelスラブ断面長M2.Text = ""
         Labelスラブ断面長M3.Text = ""
@@ -299,10 +299,10 @@ Partial Public Class betakiso
     End Sub
 
     ''' <summary>
-    ''' Same as szy, but it also clears the d1–d4 inputs and j1–j4 labels. Slab dimensions and
+    ''' Same as ClearスラブMomentOnward, but it also clears the d1–d4 inputs and j1–j4 labels. Slab dimensions and
     ''' thickness are kept.
     ''' </summary>
-    Private Sub szz()
+    Private Sub ClearスラブDjAndMomentOnward()
         Textスラブ断面d1.Text = ""
         Textスラブ断面d2.Text = ""
         Textスラブ断面d3.Text = ""

@@ -2,30 +2,30 @@ Partial Public Class betakiso
     Inherits System.Windows.Forms.Form
 
     ' The beam handler reaches the beam index and the prompt flags of the other input handlers
-    ' under its own names: 基礎梁番号 is bjl, 基礎梁一覧選択 bim, 空白削除判定 bhu, 削除判定 bil and
-    ' 囲み符号重複判定 bin.
+    ' under its own names: 基礎梁番号 is 基礎梁Row, 基礎梁一覧選択 SkipNextSavePrompt, 空白削除判定 基礎梁RadioFirstDone, 削除判定 bil and
+    ' 囲み符号重複判定 RadioEventParity.
     Private Property 基礎梁番号 As Integer
         Get
-            Return bjl
+            Return 基礎梁Row
         End Get
         Set(ByVal value As Integer)
-            bjl = value
+            基礎梁Row = value
         End Set
     End Property
     Private Property 基礎梁一覧選択 As Boolean
         Get
-            Return bim
+            Return SkipNextSavePrompt
         End Get
         Set(ByVal value As Boolean)
-            bim = value
+            SkipNextSavePrompt = value
         End Set
     End Property
     Private Property 空白削除判定 As Integer
         Get
-            Return bhu
+            Return 基礎梁RadioFirstDone
         End Get
         Set(ByVal value As Integer)
-            bhu = value
+            基礎梁RadioFirstDone = value
         End Set
     End Property
     Private Property 削除判定 As Boolean
@@ -38,10 +38,10 @@ Partial Public Class betakiso
     End Property
     Private Property 囲み符号重複判定 As Integer
         Get
-            Return bin
+            Return RadioEventParity
         End Get
         Set(ByVal value As Integer)
-            bin = value
+            RadioEventParity = value
         End Set
     End Property
 

@@ -5,14 +5,14 @@ Imports KabeChk6.lz.md.Forms
 Partial Public Class betakiso
     Inherits System.Windows.Forms.Form
 
-    Dim bjk As Integer
+    Dim スラブ配筋No As Integer
 
     Private Sub スラブ配筋1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radioスラブ配筋1.CheckedChanged, Radioスラブ配筋2.CheckedChanged
         Radioスラブ配筋1.BackColor = Color.FromKnownColor(KnownColor.Control)
         Radioスラブ配筋2.BackColor = Color.FromKnownColor(KnownColor.Control)
         If Radioスラブ配筋1.Checked = True Then
             Radioスラブ配筋1.BackColor = Color.FromArgb(192, 255, 255)
-            bjk = 1
+            スラブ配筋No = 1
         ElseIf Radioスラブ配筋2.Checked = True Then
             ' Val of an empty or non-numeric box is 0, so that also falls here. Setting
             ' Radioスラブ配筋1.Checked raises CheckedChanged, and this handler runs again before the
@@ -20,14 +20,14 @@ Partial Public Class betakiso
             If Val(Textスラブ断面厚.Text) <= 15 Then
                 Radioスラブ配筋1.Checked = True
                 Radioスラブ配筋1.BackColor = Color.FromArgb(192, 255, 255)
-                bjk = 1
+                スラブ配筋No = 1
                 MessageBox.Show(ml.Υψ(), ml.ғ(), MessageBoxButtons.OK, MessageBoxIcon.Asterisk, MessageBoxDefaultButton.Button1)
             Else
                 Radioスラブ配筋2.BackColor = Color.FromArgb(192, 255, 255)
-                bjk = 2
+                スラブ配筋No = 2
             End If
         End If
-        szz()
+        ClearスラブDjAndMomentOnward()
     End Sub
 
     Private Sub 基礎梁あばら筋_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio基礎梁あばら筋1.CheckedChanged
@@ -48,15 +48,15 @@ Partial Public Class betakiso
         If Val(Beta水平荷重(63)) = 0 Then
             MessageBox.Show(ml.Τқ(), ml.ª(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) : Exit Sub
         End If
-        If Val(Beta接地圧(bjf, 11)) = 0 Then
-        ElseIf Val(Beta水平荷重(63)) <> Val(Beta接地圧(bjf, 11)) Then
+        If Val(Beta接地圧(接地圧Row, 11)) = 0 Then
+        ElseIf Val(Beta水平荷重(63)) <> Val(Beta接地圧(接地圧Row, 11)) Then
             If MessageBox.Show(ml.Υχ(), ml.ª(), MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.OK Then
             End If
         End If
 
 
         ' The earlier pressure results are cleared so they do not stand beside a changed Wh.
-        If bie = False Then
+        If 接地圧Filling = False Then
             すべて消去()
         End If
 

@@ -42,7 +42,7 @@ Partial Public Class betakiso
 
     'メモ: 以下のプロシージャはフォームの部品を作成して配置します。
     <System.Diagnostics.DebuggerStepThrough()> _
-    Private Sub szu()
+    Private Sub InitializeComponent()
         Me.mx = New System.ComponentModel.Container()
         Me.Text水平建物h3 = New System.Windows.Forms.TextBox()
         Me.Text水平建物h4 = New System.Windows.Forms.TextBox()

@@ -3,13 +3,13 @@ Partial Public Class betakiso
 
     Private mx As System.ComponentModel.IContainer
 
-    Private bhs As Integer = 0
-    Private bht As Integer = 0
-    Private bhu As Integer = 0
+    Private 接地圧RadioFirstDone As Integer = 0
+    Private スラブ断面RadioFirstDone As Integer = 0
+    Private 基礎梁RadioFirstDone As Integer = 0
     Private bhv As Integer = 0
 
-    Private bhw As Boolean = False
-    Private bhx As Boolean = True
+    Private 並替CopyMode As Boolean = False
+    Private スラブWLCopyその他Next As Boolean = True
     Private bhy As Boolean = True
     Private bhz As Boolean = True
 
@@ -17,37 +17,37 @@ Partial Public Class betakiso
     ''' Visual Basic array bounds are inclusive, so this table holds 10 by 30 Object cells, all
     ''' Nothing until filled.
     ''' </summary>
-    Private bia(9, 29) As Object
-    Private bib(9, 69) As Object
-    Private bic(9, 89) As Object
-    Private bid(9, 69) As Object
+    Private Print接地圧List(9, 29) As Object
+    Private PrintスラブList(9, 69) As Object
+    Private Print基礎梁List(9, 89) As Object
+    Private Print人通口List(9, 69) As Object
 
-    Private bie As Boolean = False
-    Private bif As Boolean = False
-    Private big As Boolean = False
+    Private 接地圧Filling As Boolean = False
+    Private スラブ断面Filling As Boolean = False
+    Private 基礎梁Filling As Boolean = False
 
-    Private bih As Boolean = False
-    Private bii As Boolean = False
+    Private 水平荷重Filling As Boolean = False
+    Private 見付面積Updating As Boolean = False
     Private bij As Boolean = False
     Private bil As Boolean = False
-    Private bim As Boolean = False
+    Private SkipNextSavePrompt As Boolean = False
 
-    Private bin As Integer = 0
+    Private RadioEventParity As Integer = 0
     Private bio As String = ""
 
-    Private biq As Boolean = False
+    Private PrintMarginsSet As Boolean = False
 
-    Private bix As Integer = 0
+    Private BetaPrintSheetNo As Integer = 0
 
     Private biy As Integer = 0
-    Private biz As Integer = 0
+    Private PrintスラブRow As Integer = 0
     Private bja As Integer = 0
-    Private bjb As Integer = 0
+    Private Print人通口Row As Integer = 0
 
     Private bji As Integer = 0
 
     Public Sub New()
-        szu()
+        InitializeComponent()
     End Sub
 
     <System.Diagnostics.DebuggerNonUserCode()>
