@@ -5,7 +5,7 @@ Partial Public Class SankozuSansyo
     ''' Index of the floor whose values are shown. It is passed to every per-floor array read from
     ''' ma.mh.
     ''' </summary>
-    Private jfa As Object
+    Private HyojiKaiNo As Object
 
 #Region "OnClosing"
     Private Sub SankozuSansyo_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
@@ -137,69 +137,69 @@ Partial Public Class SankozuSansyo
             ' give -(10 - 4.5) = -5.5.
             ListView1.Items.Add("")
             ListView1.Items(0).SubItems.Add(ma.ml.mjj())
-            ListView1.Items(0).SubItems.Add(Format(-(ma.mh.MaxWidthX1(jfa) - ma.mh.JusinX(jfa)), ma.ml.mjk()))
-            ListView1.Items(0).SubItems.Add(Format(-(ma.mh.MaxWidthY1(jfa) - ma.mh.JusinY(jfa)), ma.ml.mjk()))
-            ListView1.Items(0).SubItems.Add(Format(-(ma.mh.MaxWidthX1(jfa) - ma.mh.GosinX(jfa)), ma.ml.mjk()))
-            ListView1.Items(0).SubItems.Add(Format(-(ma.mh.MaxWidthY1(jfa) - ma.mh.GosinY(jfa)), ma.ml.mjk()))
+            ListView1.Items(0).SubItems.Add(Format(-(ma.mh.MaxWidthX1(HyojiKaiNo) - ma.mh.JusinX(HyojiKaiNo)), ma.ml.mjk()))
+            ListView1.Items(0).SubItems.Add(Format(-(ma.mh.MaxWidthY1(HyojiKaiNo) - ma.mh.JusinY(HyojiKaiNo)), ma.ml.mjk()))
+            ListView1.Items(0).SubItems.Add(Format(-(ma.mh.MaxWidthX1(HyojiKaiNo) - ma.mh.GosinX(HyojiKaiNo)), ma.ml.mjk()))
+            ListView1.Items(0).SubItems.Add(Format(-(ma.mh.MaxWidthY1(HyojiKaiNo) - ma.mh.GosinY(HyojiKaiNo)), ma.ml.mjk()))
 
             ListView1.Items.Add("")
             ListView1.Items(1).SubItems.Add(ma.ml.mjl())
-            ListView1.Items(1).SubItems.Add(Format(-(ma.mh.MaxWidthX1(jfa) - ma.mh.JusinX(jfa)), ma.ml.mjk()))
-            ListView1.Items(1).SubItems.Add(Format(-(ma.mh.MaxWidthY2(jfa) - ma.mh.JusinY(jfa)), ma.ml.mjk()))
-            ListView1.Items(1).SubItems.Add(Format(-(ma.mh.MaxWidthX1(jfa) - ma.mh.GosinX(jfa)), ma.ml.mjk()))
-            ListView1.Items(1).SubItems.Add(Format(-(ma.mh.MaxWidthY2(jfa) - ma.mh.GosinY(jfa)), ma.ml.mjk()))
+            ListView1.Items(1).SubItems.Add(Format(-(ma.mh.MaxWidthX1(HyojiKaiNo) - ma.mh.JusinX(HyojiKaiNo)), ma.ml.mjk()))
+            ListView1.Items(1).SubItems.Add(Format(-(ma.mh.MaxWidthY2(HyojiKaiNo) - ma.mh.JusinY(HyojiKaiNo)), ma.ml.mjk()))
+            ListView1.Items(1).SubItems.Add(Format(-(ma.mh.MaxWidthX1(HyojiKaiNo) - ma.mh.GosinX(HyojiKaiNo)), ma.ml.mjk()))
+            ListView1.Items(1).SubItems.Add(Format(-(ma.mh.MaxWidthY2(HyojiKaiNo) - ma.mh.GosinY(HyojiKaiNo)), ma.ml.mjk()))
 
             ListView1.Items.Add("")
             ListView1.Items(2).SubItems.Add(ma.ml.mjm())
-            ListView1.Items(2).SubItems.Add(Format(-(ma.mh.MaxWidthX2(jfa) - ma.mh.JusinX(jfa)), ma.ml.mjk()))
-            ListView1.Items(2).SubItems.Add(Format(-(ma.mh.MaxWidthY2(jfa) - ma.mh.JusinY(jfa)), ma.ml.mjk()))
-            ListView1.Items(2).SubItems.Add(Format(-(ma.mh.MaxWidthX2(jfa) - ma.mh.GosinX(jfa)), ma.ml.mjk()))
-            ListView1.Items(2).SubItems.Add(Format(-(ma.mh.MaxWidthY2(jfa) - ma.mh.GosinY(jfa)), ma.ml.mjk()))
+            ListView1.Items(2).SubItems.Add(Format(-(ma.mh.MaxWidthX2(HyojiKaiNo) - ma.mh.JusinX(HyojiKaiNo)), ma.ml.mjk()))
+            ListView1.Items(2).SubItems.Add(Format(-(ma.mh.MaxWidthY2(HyojiKaiNo) - ma.mh.JusinY(HyojiKaiNo)), ma.ml.mjk()))
+            ListView1.Items(2).SubItems.Add(Format(-(ma.mh.MaxWidthX2(HyojiKaiNo) - ma.mh.GosinX(HyojiKaiNo)), ma.ml.mjk()))
+            ListView1.Items(2).SubItems.Add(Format(-(ma.mh.MaxWidthY2(HyojiKaiNo) - ma.mh.GosinY(HyojiKaiNo)), ma.ml.mjk()))
 
             ListView1.Items.Add("")
             ListView1.Items(3).SubItems.Add(ma.ml.mjn())
-            ListView1.Items(3).SubItems.Add(Format(-(ma.mh.MaxWidthX2(jfa) - ma.mh.JusinX(jfa)), ma.ml.mjk()))
-            ListView1.Items(3).SubItems.Add(Format(-(ma.mh.MaxWidthY1(jfa) - ma.mh.JusinY(jfa)), ma.ml.mjk()))
-            ListView1.Items(3).SubItems.Add(Format(-(ma.mh.MaxWidthX2(jfa) - ma.mh.GosinX(jfa)), ma.ml.mjk()))
-            ListView1.Items(3).SubItems.Add(Format(-(ma.mh.MaxWidthY1(jfa) - ma.mh.GosinY(jfa)), ma.ml.mjk()))
+            ListView1.Items(3).SubItems.Add(Format(-(ma.mh.MaxWidthX2(HyojiKaiNo) - ma.mh.JusinX(HyojiKaiNo)), ma.ml.mjk()))
+            ListView1.Items(3).SubItems.Add(Format(-(ma.mh.MaxWidthY1(HyojiKaiNo) - ma.mh.JusinY(HyojiKaiNo)), ma.ml.mjk()))
+            ListView1.Items(3).SubItems.Add(Format(-(ma.mh.MaxWidthX2(HyojiKaiNo) - ma.mh.GosinX(HyojiKaiNo)), ma.ml.mjk()))
+            ListView1.Items(3).SubItems.Add(Format(-(ma.mh.MaxWidthY1(HyojiKaiNo) - ma.mh.GosinY(HyojiKaiNo)), ma.ml.mjk()))
 
             ' The difference is taken as an absolute value, so the label shows size only and not
             ' which side.
-            Label重剛心差Ｘ方向.Text = Format(System.Math.Abs(ma.mh.JusinX(jfa) - ma.mh.GosinX(jfa)), ma.ml.mjk())
-            Label重剛心差Ｙ方向.Text = Format(System.Math.Abs(ma.mh.JusinY(jfa) - ma.mh.GosinY(jfa)), ma.ml.mjk())
+            Label重剛心差Ｘ方向.Text = Format(System.Math.Abs(ma.mh.JusinX(HyojiKaiNo) - ma.mh.GosinX(HyojiKaiNo)), ma.ml.mjk())
+            Label重剛心差Ｙ方向.Text = Format(System.Math.Abs(ma.mh.JusinY(HyojiKaiNo) - ma.mh.GosinY(HyojiKaiNo)), ma.ml.mjk())
 
         ElseIf Radio性能表示計算.Checked = True Then
 
             ListView1.Items.Add("")
             ListView1.Items(0).SubItems.Add(ma.ml.mjj())
-            ListView1.Items(0).SubItems.Add(Format(-(ma.mh.MaxWidthX1(jfa) - ma.mh.JusinX(jfa)), ma.ml.mjk()))
-            ListView1.Items(0).SubItems.Add(Format(-(ma.mh.MaxWidthY1(jfa) - ma.mh.JusinY(jfa)), ma.ml.mjk()))
-            ListView1.Items(0).SubItems.Add(Format(-(ma.mh.MaxWidthX1(jfa) - ma.mh.Seino_GosinX(jfa)), ma.ml.mjk()))
-            ListView1.Items(0).SubItems.Add(Format(-(ma.mh.MaxWidthY1(jfa) - ma.mh.Seino_GosinY(jfa)), ma.ml.mjk()))
+            ListView1.Items(0).SubItems.Add(Format(-(ma.mh.MaxWidthX1(HyojiKaiNo) - ma.mh.JusinX(HyojiKaiNo)), ma.ml.mjk()))
+            ListView1.Items(0).SubItems.Add(Format(-(ma.mh.MaxWidthY1(HyojiKaiNo) - ma.mh.JusinY(HyojiKaiNo)), ma.ml.mjk()))
+            ListView1.Items(0).SubItems.Add(Format(-(ma.mh.MaxWidthX1(HyojiKaiNo) - ma.mh.Seino_GosinX(HyojiKaiNo)), ma.ml.mjk()))
+            ListView1.Items(0).SubItems.Add(Format(-(ma.mh.MaxWidthY1(HyojiKaiNo) - ma.mh.Seino_GosinY(HyojiKaiNo)), ma.ml.mjk()))
 
             ListView1.Items.Add("")
             ListView1.Items(1).SubItems.Add(ma.ml.mjl())
-            ListView1.Items(1).SubItems.Add(Format(-(ma.mh.MaxWidthX1(jfa) - ma.mh.JusinX(jfa)), ma.ml.mjk()))
-            ListView1.Items(1).SubItems.Add(Format(-(ma.mh.MaxWidthY2(jfa) - ma.mh.JusinY(jfa)), ma.ml.mjk()))
-            ListView1.Items(1).SubItems.Add(Format(-(ma.mh.MaxWidthX1(jfa) - ma.mh.Seino_GosinX(jfa)), ma.ml.mjk()))
-            ListView1.Items(1).SubItems.Add(Format(-(ma.mh.MaxWidthY2(jfa) - ma.mh.Seino_GosinY(jfa)), ma.ml.mjk()))
+            ListView1.Items(1).SubItems.Add(Format(-(ma.mh.MaxWidthX1(HyojiKaiNo) - ma.mh.JusinX(HyojiKaiNo)), ma.ml.mjk()))
+            ListView1.Items(1).SubItems.Add(Format(-(ma.mh.MaxWidthY2(HyojiKaiNo) - ma.mh.JusinY(HyojiKaiNo)), ma.ml.mjk()))
+            ListView1.Items(1).SubItems.Add(Format(-(ma.mh.MaxWidthX1(HyojiKaiNo) - ma.mh.Seino_GosinX(HyojiKaiNo)), ma.ml.mjk()))
+            ListView1.Items(1).SubItems.Add(Format(-(ma.mh.MaxWidthY2(HyojiKaiNo) - ma.mh.Seino_GosinY(HyojiKaiNo)), ma.ml.mjk()))
 
             ListView1.Items.Add("")
             ListView1.Items(2).SubItems.Add(ma.ml.mjm())
-            ListView1.Items(2).SubItems.Add(Format(-(ma.mh.MaxWidthX2(jfa) - ma.mh.JusinX(jfa)), ma.ml.mjk()))
-            ListView1.Items(2).SubItems.Add(Format(-(ma.mh.MaxWidthY2(jfa) - ma.mh.JusinY(jfa)), ma.ml.mjk()))
-            ListView1.Items(2).SubItems.Add(Format(-(ma.mh.MaxWidthX2(jfa) - ma.mh.Seino_GosinX(jfa)), ma.ml.mjk()))
-            ListView1.Items(2).SubItems.Add(Format(-(ma.mh.MaxWidthY2(jfa) - ma.mh.Seino_GosinY(jfa)), ma.ml.mjk()))
+            ListView1.Items(2).SubItems.Add(Format(-(ma.mh.MaxWidthX2(HyojiKaiNo) - ma.mh.JusinX(HyojiKaiNo)), ma.ml.mjk()))
+            ListView1.Items(2).SubItems.Add(Format(-(ma.mh.MaxWidthY2(HyojiKaiNo) - ma.mh.JusinY(HyojiKaiNo)), ma.ml.mjk()))
+            ListView1.Items(2).SubItems.Add(Format(-(ma.mh.MaxWidthX2(HyojiKaiNo) - ma.mh.Seino_GosinX(HyojiKaiNo)), ma.ml.mjk()))
+            ListView1.Items(2).SubItems.Add(Format(-(ma.mh.MaxWidthY2(HyojiKaiNo) - ma.mh.Seino_GosinY(HyojiKaiNo)), ma.ml.mjk()))
 
             ListView1.Items.Add("")
             ListView1.Items(3).SubItems.Add(ma.ml.mjn())
-            ListView1.Items(3).SubItems.Add(Format(-(ma.mh.MaxWidthX2(jfa) - ma.mh.JusinX(jfa)), ma.ml.mjk()))
-            ListView1.Items(3).SubItems.Add(Format(-(ma.mh.MaxWidthY1(jfa) - ma.mh.JusinY(jfa)), ma.ml.mjk()))
-            ListView1.Items(3).SubItems.Add(Format(-(ma.mh.MaxWidthX2(jfa) - ma.mh.Seino_GosinX(jfa)), ma.ml.mjk()))
-            ListView1.Items(3).SubItems.Add(Format(-(ma.mh.MaxWidthY1(jfa) - ma.mh.Seino_GosinY(jfa)), ma.ml.mjk()))
+            ListView1.Items(3).SubItems.Add(Format(-(ma.mh.MaxWidthX2(HyojiKaiNo) - ma.mh.JusinX(HyojiKaiNo)), ma.ml.mjk()))
+            ListView1.Items(3).SubItems.Add(Format(-(ma.mh.MaxWidthY1(HyojiKaiNo) - ma.mh.JusinY(HyojiKaiNo)), ma.ml.mjk()))
+            ListView1.Items(3).SubItems.Add(Format(-(ma.mh.MaxWidthX2(HyojiKaiNo) - ma.mh.Seino_GosinX(HyojiKaiNo)), ma.ml.mjk()))
+            ListView1.Items(3).SubItems.Add(Format(-(ma.mh.MaxWidthY1(HyojiKaiNo) - ma.mh.Seino_GosinY(HyojiKaiNo)), ma.ml.mjk()))
 
-            Label重剛心差Ｘ方向.Text = Format(System.Math.Abs(ma.mh.JusinX(jfa) - ma.mh.Seino_GosinX(jfa)), ma.ml.mjk())
-            Label重剛心差Ｙ方向.Text = Format(System.Math.Abs(ma.mh.JusinY(jfa) - ma.mh.Seino_GosinY(jfa)), ma.ml.mjk())
+            Label重剛心差Ｘ方向.Text = Format(System.Math.Abs(ma.mh.JusinX(HyojiKaiNo) - ma.mh.Seino_GosinX(HyojiKaiNo)), ma.ml.mjk())
+            Label重剛心差Ｙ方向.Text = Format(System.Math.Abs(ma.mh.JusinY(HyojiKaiNo) - ma.mh.Seino_GosinY(HyojiKaiNo)), ma.ml.mjk())
         End If
     End Sub
 

@@ -114,7 +114,7 @@ Partial Public Class SankozuSansyo
             End If
 
         Else
-            jfa = sender.Tag() + 1
+            HyojiKaiNo = sender.Tag() + 1
             DataGrid_setup()
         End If
 
@@ -212,7 +212,7 @@ ErrIPPAN:
 
     End Sub
 
-    Private Sub ButtonKirikae_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button設定.Click
+    Private Sub Button設定_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button設定.Click
         Dim ArrCount2 As Integer
         Dim ArrCount As Integer
         Dim BunmenNO As Integer = 0
@@ -314,7 +314,7 @@ ErrIPPAN:
 
     End Sub
 
-    Private Sub CANCELBUTTON_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button戻る.Click
+    Private Sub Button戻る_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button戻る.Click
 
         Me.Close()
 

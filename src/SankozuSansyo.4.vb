@@ -7,7 +7,7 @@ Partial Public Class SankozuSansyo
     ''' Y position. When there are no lines, it returns before clearing anything, so the lists keep
     ''' their old contents.
     ''' </summary>
-    Private Sub jfg()
+    Private Sub Fill通芯Grids()
         If ma.mh.SinCount = 0 Then Exit Sub
         maincad.ListBox2.Items.Clear()
         ListBox1.Items.Clear()
@@ -133,7 +133,7 @@ Partial Public Class SankozuSansyo
     ''' <summary>
     ''' Keeps this window above other windows while the checkbox is ticked.
     ''' </summary>
-    Private Sub bo(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check最前面.CheckedChanged
+    Private Sub Check最前面_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check最前面.CheckedChanged
         If Check最前面.Checked = True Then
             Me.TopMost = True
         Else
@@ -141,13 +141,13 @@ Partial Public Class SankozuSansyo
         End If
     End Sub
     'widthの変更を許可しない
-    Private Sub jfb(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnWidthChangingEventArgs) Handles ListView1.ColumnWidthChanging
+    Private Sub ListView1_ColumnWidthChanging(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnWidthChangingEventArgs) Handles ListView1.ColumnWidthChanging
         'widthの変更を許可しない
         e.NewWidth = ListView1.Columns(e.ColumnIndex).Width
         e.Cancel = True
     End Sub
     'widthの変更を許可しない
-    Private Sub jfd(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnWidthChangingEventArgs) Handles ListView3.ColumnWidthChanging
+    Private Sub ListView3_ColumnWidthChanging(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnWidthChangingEventArgs) Handles ListView3.ColumnWidthChanging
         'widthの変更を許可しない
         e.NewWidth = ListView3.Columns(e.ColumnIndex).Width
         e.Cancel = True
@@ -156,7 +156,7 @@ Partial Public Class SankozuSansyo
     ''' Maps the chosen row of ListView3 to a floor spec number (SuiheiyukaNo) and a value
     ''' (SuiheiyukaNo2), then shows both.
     ''' </summary>
-    Private Sub bO1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListView3.SelectedIndexChanged
+    Private Sub ListView3_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListView3.SelectedIndexChanged
         Dim gg As Integer
         gg = 0
         ' Only the last selected index counts. With nothing selected, gg stays 0 and the first row
@@ -283,7 +283,7 @@ Partial Public Class SankozuSansyo
     ''' state, so the order of the two calls does not matter. If neither button is checked, nothing
     ''' changes.
     ''' </summary>
-    Private Sub bp(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio太陽Ｐ1.CheckedChanged, Radio太陽Ｐ2.CheckedChanged
+    Private Sub Radio太陽Ｐ1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio太陽Ｐ1.CheckedChanged, Radio太陽Ｐ2.CheckedChanged
         If Radio太陽Ｐ1.Checked = True Then
             ' The chosen option is shown with a light cyan background, and the others go back to
             ' the system control colour.
@@ -304,7 +304,7 @@ Partial Public Class SankozuSansyo
     ''' Storey-height option. HayamiKaidaka takes 1, 2 or 3 to match the button number, and the
     ''' chosen button gets the highlight colour.
     ''' </summary>
-    Private Sub bP1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio階高1.CheckedChanged, Radio階高2.CheckedChanged, Radio階高3.CheckedChanged
+    Private Sub Radio階高1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio階高1.CheckedChanged, Radio階高2.CheckedChanged, Radio階高3.CheckedChanged
         If Radio階高1.Checked = True Then
             Radio階高1.BackColor = Color.FromArgb(192, 255, 255)
             Radio階高2.BackColor = Color.FromKnownColor(Drawing.KnownColor.Control)
@@ -332,7 +332,7 @@ Partial Public Class SankozuSansyo
     ''' 10, 12. For example, 09 gives 4. A new button added to the middle of the list shifts every
     ''' later index.
     ''' </summary>
-    Private Sub bq(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio床面積比02.CheckedChanged, Radio床面積比04.CheckedChanged, Radio床面積比06.CheckedChanged, Radio床面積比08.CheckedChanged, Radio床面積比09.CheckedChanged, Radio床面積比10.CheckedChanged, Radio床面積比12.CheckedChanged
+    Private Sub Radio床面積比02_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio床面積比02.CheckedChanged, Radio床面積比04.CheckedChanged, Radio床面積比06.CheckedChanged, Radio床面積比08.CheckedChanged, Radio床面積比09.CheckedChanged, Radio床面積比10.CheckedChanged, Radio床面積比12.CheckedChanged
 
         If Radio床面積比02.Checked = True Then
             ma.mh.HayamiMensekiHi = 0

@@ -163,7 +163,7 @@ Partial Public Class SankozuSansyo
             DataGridView任意Ｙ.Columns(1).HeaderText = ml.kfx()
             Group任意文字Ｘ.Text = ml.mju()
             Group任意文字Ｙ.Text = ml.mjv()
-            jfg()
+            Fill通芯Grids()
         ElseIf Sankozu = 30 Then '制震表
             Text = ml.lod() : Width = 396 : Height = 109
             Panel制震金具表.Visible = True

@@ -9,7 +9,7 @@ Partial Public Class SetugoKekka
     ''' Draws the whole sheet in order: header lines, cell marks, then the result table laid over
     ''' them, then the legend. Text therefore sits on top of the fills, frames and crosses.
     ''' </summary>
-    Private Sub jjn()
+    Private Sub DrawSetugoKekkaSheet()
         Dim i, j, s, z As Integer
         Dim iti1, iti2, iti3 As String
 

@@ -5,7 +5,7 @@ Partial Public Class SetugoKekka
     ''' Draws the whole results table into a bitmap on PictureBox1: title, four heading rows, one
     ''' row per wall line for X and then for Y, then the grid and a footer line.
     ''' </summary>
-    Private Sub jjo()
+    Private Sub DrawKabeSenTable()
 
         ' Any failing statement below is skipped and drawing carries on with the values already in
         ' the variables, so one bad row or string never stops the rest of the table from being

@@ -2,7 +2,7 @@ Imports ma
 Partial Public Class SetugoKekka
     Inherits System.Windows.Forms.Form
 
-    Private Sub jjp()
+    Private Sub DrawHiutiYukaBairituTable()
 
         ' A statement that throws is skipped and the next one runs, so drawing always reaches the
         ' end. A failed assignment leaves XTitleStr holding the previous text, which is then drawn

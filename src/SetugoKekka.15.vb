@@ -6,7 +6,7 @@ Partial Public Class SetugoKekka
     ''' then a legend for the three judgements. With pctWheelDeltaDivision = 0 the loop is skipped and only the header
     ''' and legend are drawn.
     ''' </summary>
-    Private Sub jjr()
+    Private Sub DrawDosaHasiraTable()
         ' A failing statement is skipped and drawing goes on, so a bad value or font leaves a gap
         ' instead of stopping the method.
         On Error Resume Next

@@ -1,7 +1,7 @@
 Partial Public Class SetugoKekka
     Inherits System.Windows.Forms.Form
 
-    Private Sub jjs()
+    Private Sub DrawKabeSiyoSheet()
 
         Dim kariText As String = ""
         Dim i As Integer

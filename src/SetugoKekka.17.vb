@@ -7,7 +7,7 @@ Partial Public Class SetugoKekka
     ''' first table is always drawn. The set-back table is drawn only under the condition tested
     ''' further down. At the end the box height is cut to fit what was drawn.
     ''' </summary>
-    Private Sub jjt()
+    Private Sub DrawUsedElementLegend()
         Dim myBitmap As Bitmap
         Dim myFont As Font
         Dim myGraphics As Graphics

@@ -10,7 +10,7 @@ Partial Public Class SetugoKekka
     ''' Shows the result view picked by mh.KabeBaiHyoji (0 to 3), but only when its matching radio
     ''' button is checked; otherwise nothing changes.
     ''' </summary>
-    Private Sub 建具表詳細()
+    Private Sub ShowKabeBaiHyojiView()
 
         Dim i As Integer
 
@@ -43,12 +43,12 @@ Partial Public Class SetugoKekka
                 ' Each wall line takes 17 px, on top of 110 px and 100 px margins. Example: 4
                 ' X-lines and 3 Y-lines give 110 + 5 * 17 + 100 = 295.
                 PictureBox1.Height = 110 + ((mh.KabeSenCount1X + mh.KabeSenCount1Y - 2) * 17) + 100
-                Call jjo()
+                Call DrawKabeSenTable()
 
             Else
                 mh.KaiHyoji = 1
                 PictureBox1.Height = 110 + ((mh.KabeSenCount2X + mh.KabeSenCount2Y - 2) * 17) + 100
-                Call jjo()
+                Call DrawKabeSenTable()
             End If
             '------------------------
         ElseIf mh.KabeBaiHyoji = 1 Then
@@ -67,12 +67,12 @@ Partial Public Class SetugoKekka
 
                 ' Same row sizing as the wall-line view, plus a fixed 520 px block.
                 PictureBox1.Height = 110 + ((mh.YukaBairituCount1X + mh.YukaBairituCount1Y - 2) * 17) + 100 + 520
-                Call jjp()
+                Call DrawHiutiYukaBairituTable()
 
             Else
                 mh.KaiHyoji = 1
                 PictureBox1.Height = 110 + ((mh.YukaBairituCount2X + mh.YukaBairituCount2Y - 2) * 17) + 100 + 520
-                Call jjp()
+                Call DrawHiutiYukaBairituTable()
             End If
 
             '------------------------
@@ -180,7 +180,7 @@ Partial Public Class SetugoKekka
             Panel1.VerticalScroll.Value = 0
             Panel1.HorizontalScroll.Value = 0
 
-            Call jjr()
+            Call DrawDosaHasiraTable()
 
 
         End If

@@ -378,7 +378,7 @@ Partial Public Class SetugoKekka
                     End If
                     Radio胴差柱.Enabled = False
                 End If
-                建具表詳細()
+                ShowKabeBaiHyojiView()
                 ' Exits here so the Radio床倍率 disable further down does not apply on this path.
                 Exit Sub
             End If
@@ -442,7 +442,7 @@ Partial Public Class SetugoKekka
             GroupBox16.Visible = False
             GroupBox1.Visible = False
 
-            jjs()
+            DrawKabeSiyoSheet()
             PictureBox1.Select()
         ElseIf mh.KekkaFormChk = 3 Then
 
@@ -457,7 +457,7 @@ Partial Public Class SetugoKekka
             GroupBox16.Visible = False
             GroupBox1.Visible = False
 
-            jjt()
+            DrawUsedElementLegend()
             PictureBox1.Select()
 
         ElseIf mh.KekkaFormChk = 10 Then
@@ -488,8 +488,8 @@ Partial Public Class SetugoKekka
             ' 1 from the top.
             Panel1.HorizontalScroll.Value = 0
             Panel1.VerticalScroll.Value = 0
-            jjk = 1
-            jjx()
+            KabeTeigenPageNo = 1
+            FillKabeTeigenList()
             ' The two paging buttons are enabled together, only when there are more than 20 items.
             If ListBox4.Items.Count <= 20 Then
                 Button前頁.Enabled = False
@@ -500,7 +500,7 @@ Partial Public Class SetugoKekka
             End If
             Panel1.AutoScrollPosition = New Point(0, 0)
 
-            jjw()
+            DrawKabeTeigenPage()
 
 
             ' Storey buttons are enabled by storey count first. Then any storey with zero
@@ -522,7 +522,7 @@ Partial Public Class SetugoKekka
     End Sub
 
     ''' <summary>
-    ''' The girder-column table of a two-storey house (Radio胴差柱, drawn by jjr): one row per
+    ''' The girder-column table of a two-storey house (Radio胴差柱, drawn by DrawDosaHasiraTable): one row per
     ''' through column (CadData kind 8), at most 51, in CadData order. Columns 0 and 1 hold its X and
     ''' Y. Column 2 is 1 when a corner column (kind 9) of storey 2 stands at the same point and
     ''' column 3 is 1 when one of storey 1 does, matched within SakuzuGosa as NanameDesumiARI

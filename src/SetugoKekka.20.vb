@@ -4,11 +4,11 @@ Partial Public Class SetugoKekka
 #Region "測定面の場合の表作成"
 
     ''' <summary>
-    ''' Draws page jjk (counted from 1) of the measured-surface table onto PictureBox1, 20 ListBox4
+    ''' Draws page KabeTeigenPageNo (counted from 1) of the measured-surface table onto PictureBox1, 20 ListBox4
     ''' items per page. The table is 180 mm wide, starting at sj. An empty list shows only a
     ''' message.
     ''' </summary>
-    Private Sub jjw()
+    Private Sub DrawKabeTeigenPage()
         Dim myPen As New System.Drawing.Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim mySolidBrush As New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim HFont As Single = 9
@@ -32,12 +32,12 @@ Partial Public Class SetugoKekka
         ' When a later page exists, this page is full and gets the fixed height. Otherwise the
         ' height is 19 for the heading, 18 per row and 10 spare, times 3.8. For example, 3 rows
         ' give (19 + 54 + 10) * 3.8 = 315.4, stored as 315.
-        If ListBox4.Items.Count > jjk * 20 Then
+        If ListBox4.Items.Count > KabeTeigenPageNo * 20 Then
             PictureBox1.Height = 1600
         ElseIf ListBox4.Items.Count = 0 Then
             PictureBox1.Height = 100
         Else
-            PictureBox1.Height = (19 + (ListBox4.Items.Count - (jjk - 1) * 20) * 18 + 10) * 3.8
+            PictureBox1.Height = (19 + (ListBox4.Items.Count - (KabeTeigenPageNo - 1) * 20) * 18 + 10) * 3.8
         End If
         Dim b_m As New Bitmap(PictureBox1.Width, PictureBox1.Height)
         Dim oldImage As System.Drawing.Image = PictureBox1.Image
@@ -64,7 +64,7 @@ Partial Public Class SetugoKekka
             MFont.Dispose() : MFont = New System.Drawing.Font(ma.ml.Ό(), 12, FontStyle.Bold)
             ' Adding 0.99 before Fix rounds the page count up. 41 rows give 2.05 + 0.99, so 3
             ' pages; 40 rows give 2.99, so 2.
-            moji = jjk & ma.ml.lmg() & Fix((ListBox4.Items.Count / 20) + 0.99)
+            moji = KabeTeigenPageNo & ma.ml.lmg() & Fix((ListBox4.Items.Count / 20) + 0.99)
             sz = g_m.MeasureString(moji, MFont, 5000, sformat)
             x = sj
             y = 5
@@ -175,9 +175,9 @@ Partial Public Class SetugoKekka
         ss = sm
         g_m.DrawLine(myPen, sj, sm, sj + 180, sm)
 
-        ' Only the rows of page jjk are drawn. The loop stops early on the last page when the list
+        ' Only the rows of page KabeTeigenPageNo are drawn. The loop stops early on the last page when the list
         ' runs out.
-        For i = (jjk - 1) * 20 To (jjk - 1) * 20 + 19
+        For i = (KabeTeigenPageNo - 1) * 20 To (KabeTeigenPageNo - 1) * 20 + 19
             If ListBox4.Items.Count - 1 < i Then
                 Exit For
             End If
@@ -197,7 +197,7 @@ Partial Public Class SetugoKekka
             ' The first row sits right under the heading rule, so only later rows need their own
             ' separator. Each row then advances sm by 18 (15 for the first), matching the 18 per
             ' row in the picture height.
-            If i <> (jjk - 1) * 20 Then
+            If i <> (KabeTeigenPageNo - 1) * 20 Then
                 myPen.Width = 0.6
                 sm = sm + 3
                 g_m.DrawLine(myPen, sj, sm, sj + 180, sm)

@@ -2,10 +2,10 @@ Partial Public Class SetugoKekka
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Current page number. Previous stops at 1, and Next moves on only while rows remain past jjk
+    ''' Current page number. Previous stops at 1, and Next moves on only while rows remain past KabeTeigenPageNo
     ''' * 20.
     ''' </summary>
-    Dim jjk As Integer
+    Dim KabeTeigenPageNo As Integer
     '******************************************************************************
 #Region "XNV˱ư"
 
@@ -14,7 +14,7 @@ Partial Public Class SetugoKekka
     ''' Rebuilds ListBox4 from KabeTeigen2 when KaiHyoji is 1, otherwise from KabeTeigen1. Rows are
     ''' read from 1 to the matching count, columns 1 to 20 per row.
     ''' </summary>
-    Private Sub jjx()
+    Private Sub FillKabeTeigenList()
         Dim i As Integer
         Dim kobetu As String = ""
         Dim pos As Single = 0
@@ -155,20 +155,20 @@ Partial Public Class SetugoKekka
     End Sub
 
 
-    Private Sub B2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button前頁.Click
-        ' The scroll reset puts the new page at the top of Panel1 before jjw runs.
-        If jjk > 1 Then
-            jjk -= 1
+    Private Sub Button前頁_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button前頁.Click
+        ' The scroll reset puts the new page at the top of Panel1 before DrawKabeTeigenPage runs.
+        If KabeTeigenPageNo > 1 Then
+            KabeTeigenPageNo -= 1
             Panel1.AutoScrollPosition = New System.Drawing.Point(0, 0)
-            jjw()
+            DrawKabeTeigenPage()
         End If
     End Sub
-    Private Sub B3(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button次頁.Click
+    Private Sub Button次頁_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button次頁.Click
         ' With 45 rows, page 2 can advance (45 > 40), but page 3 cannot (45 > 60 is false).
-        If ListBox4.Items.Count > jjk * 20 Then
-            jjk += 1
+        If ListBox4.Items.Count > KabeTeigenPageNo * 20 Then
+            KabeTeigenPageNo += 1
             Panel1.AutoScrollPosition = New System.Drawing.Point(0, 0)
-            jjw()
+            DrawKabeTeigenPage()
         End If
     End Sub
 

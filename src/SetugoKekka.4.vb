@@ -18,7 +18,7 @@ Partial Public Class SetugoKekka
                     Panel1.HorizontalScroll.Value = 0
                     Panel1.VerticalScroll.Value = 0
                     KaiHyoji = 0
-                    jjn()
+                    DrawSetugoKekkaSheet()
                     If Kaidate = 1 Then
                         Button２階からの補正.Visible = True
                     End If
@@ -27,7 +27,7 @@ Partial Public Class SetugoKekka
                     Panel1.HorizontalScroll.Value = 0
                     Panel1.VerticalScroll.Value = 0
                     KaiHyoji = 1
-                    jjn()
+                    DrawSetugoKekkaSheet()
                     Button２階からの補正.Visible = False
             End Select
 
@@ -75,7 +75,7 @@ Partial Public Class SetugoKekka
                     End If
 
             End Select
-            建具表詳細()
+            ShowKabeBaiHyojiView()
         End If
         PictureBox1.Select()
     End Sub
@@ -107,7 +107,7 @@ Partial Public Class SetugoKekka
                 Radio胴差柱.FlatStyle = FlatStyle.Popup
                 KabeBaiHyoji = 3
         End Select
-        建具表詳細()
+        ShowKabeBaiHyojiView()
         PictureBox1.Select()
     End Sub
 

@@ -11,7 +11,7 @@ Partial Public Class keisan_kekka
     ''' button that raised the event, and its value 1, 2 or 3 sets kai to 0, 1 or 2. The floor data
     ''' is then read at index kai + 1.
     ''' </summary>
-    Private Sub cxw(ByVal sender As Object, ByVal e As System.EventArgs) Handles Radio３階.CheckedChanged, Radio２階.CheckedChanged, Radio１階.CheckedChanged
+    Private Sub Radio３階_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Radio３階.CheckedChanged, Radio２階.CheckedChanged, Radio１階.CheckedChanged
         Dim kai As Integer, nejiri As Single, maegake As String, Getuji1 As Single, getubi2 As Single, getubi3 As Single,
         getubi4 As Single, getubi5 As Single, getubi6 As Single, getubi7 As Single, kouzou As Integer, i As Integer
 
@@ -300,8 +300,8 @@ Partial Public Class keisan_kekka
         ' shown. When 性能表示 is True, the Seino amounts are used, ListView4 and ListView5 are left
         ' empty, and the eccentricity labels are blanked.
         If 性能表示 = False Then
-            ' cxm is set to the 1-based floor number before hyoujikanuri in both branches.
-            cxm = kai + 1
+            ' KekkaKaiNo is set to the 1-based floor number before hyoujikanuri in both branches.
+            KekkaKaiNo = kai + 1
             hyoujikanuri()
 
             'Xの表示
@@ -605,7 +605,7 @@ Partial Public Class keisan_kekka
             End If
         Else
 
-            cxm = kai + 1
+            KekkaKaiNo = kai + 1
             hyoujikanuri()
 
             'Xの表示

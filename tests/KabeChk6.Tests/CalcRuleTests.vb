@@ -91,7 +91,7 @@ Public Class CalcRuleTests
     Public Sub QuarterSideRatioPassesFromHalf()
         Ui(Sub()
                Dim k = KabeChk6.My.MyProject.Forms.keisan_kekka
-               SetField(k, "cxm", 1)
+               SetField(k, "KekkaKaiNo", 1)
                mh.JusokuRituX(1, 0) = 0.9 : mh.JusokuRituX(1, 1) = 1.4
                mh.JusokuRituY(1, 0) = 1.2 : mh.JusokuRituY(1, 1) = 0.5
                Invoke(k, "hyoujikanuri")

@@ -102,8 +102,8 @@ Public Class CheckTests
                Assert.Equal(1456, CDbl(mh.SumKabeRyoX(1)))
                Assert.Equal(1456, CDbl(mh.SumKabeRyoY(1)))
                Assert.Equal(0, CDbl(mh.HensinRituX(1)))
-               ' cxw reads the storey through CallByName(sender, ml.kff) (hidden): its four-division panel is filled for storey 1.
-               SetField(k, "cxm", 1)
+               ' Radio３階_CheckedChanged reads the storey through CallByName(sender, ml.kff) (hidden): its four-division panel is filled for storey 1.
+               SetField(k, "KekkaKaiNo", 1)
                Invoke(k, "hyoujikanuri")
                Assert.Equal(4, k.ListView10.Items.Count)
                Assert.Equal(4, k.ListView13.Items.Count)
@@ -136,8 +136,8 @@ Public Class CheckTests
                ' N = A1 × B1 − L = 2 × 0.8 − 0.4 at both corners of the last X axis (x = 3640).
                Assert.Equal(1.2, CDbl(mh.KenkokuSetugo1(1, 11)), 6)
                Assert.Equal(1.2, CDbl(mh.KenkokuSetugo1(2, 11)), 6)
-               ' Radio階_Click compares the hidden Tag of Radio１階 with 0: jjn, which it runs for storey 1, is run directly.
-               Invoke(k, "jjn")
+               ' Radio階_Click compares the hidden Tag of Radio１階 with 0: DrawSetugoKekkaSheet, which it runs for storey 1, is run directly.
+               Invoke(k, "DrawSetugoKekkaSheet")
                Assert.NotNull(k.PictureBox1.Image)
                ' Closing gives the main window back, but the Application.DoEvents of its radio resets hangs Mono inside a Close: the window is hidden and what the button disabled is enabled again.
                k.Hide()
