@@ -2,7 +2,7 @@ Partial Public Class insatu
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Draws one floor's plan onto g. When bpn is not 1, the floor below (kai) is drawn first as a
+    ''' Draws one floor's plan onto g. When bpn is not 1, the floor below (ClearJunTairyokuKabeHighlight) is drawn first as a
     ''' backdrop: its room lines and labels, then its code-10 lines. Floor bpn is then drawn over it
     ''' in teal with room names. Last, bpk chooses between area lines (1) and wall-length lines (2).
     ''' Anything drawn later lands on top, so this order keeps the current floor above the backdrop

@@ -8,8 +8,8 @@ Partial Public Class keisan_kekka
 
     ''' <summary>
     ''' This handles all three floor radio buttons. A property named by ml.kff is read from the
-    ''' button that raised the event, and its value 1, 2 or 3 sets kai to 0, 1 or 2. The floor data
-    ''' is then read at index kai + 1.
+    ''' button that raised the event, and its value 1, 2 or 3 sets ClearJunTairyokuKabeHighlight to 0, 1 or 2. The floor data
+    ''' is then read at index ClearJunTairyokuKabeHighlight + 1.
     ''' </summary>
     Private Sub Radio３階_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Radio３階.CheckedChanged, Radio２階.CheckedChanged, Radio１階.CheckedChanged
         Dim kai As Integer, nejiri As Single, maegake As String, Getuji1 As Single, getubi2 As Single, getubi3 As Single,

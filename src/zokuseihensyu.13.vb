@@ -7,9 +7,9 @@ Partial Public Class zokuseihensyu
     ''' <summary>
     ''' Diagonal, X and Y base lengths for the Tag 7 rescale in Button増減_Click.
     ''' </summary>
-    Private jzl
-    Private jzm
-    Private jzn
+    Private StoredNanameLength
+    Private StoredXLength
+    Private StoredYLength
     ' Set when a mouse click gave a text box the focus, so its MouseDown selects the text again.
     Private MustSelectAll As Boolean
 
@@ -95,10 +95,10 @@ Partial Public Class zokuseihensyu
         Dim name1 As String
 
 
-        ' Indexes 0 to 100 are used, so jzd must hold 101 entries. The first empty entry ends the
+        ' Indexes 0 to 100 are used, so RoomNameList must hold 101 entries. The first empty entry ends the
         ' list everywhere below.
         For i = 0 To 100
-            jzd(i) = ""
+            RoomNameList(i) = ""
         Next i
 
         ' With no file, delete stops here, while add goes on with an empty list and creates the
@@ -112,7 +112,7 @@ Partial Public Class zokuseihensyu
             FileOpen(FN, ma.mh.KihonFolder & ml.ұ, OpenMode.Input)
             Dim R As Integer = 0
             Do Until EOF(FN)
-                jzd(R) = LineInput(FN)
+                RoomNameList(R) = LineInput(FN)
                 R += 1
                 ' Lines after the 101st are never read.
                 If R = 101 Then
@@ -136,10 +136,10 @@ Partial Public Class zokuseihensyu
             fnn = Dir(ma.mh.KihonFolder & ml.ұ, FileAttribute.Normal)
             If fnn <> "" Then
                 For i = 0 To 100
-                    If jzd(i) = "" Then
+                    If RoomNameList(i) = "" Then
                         Exit For
                     End If
-                    If Combo部屋名.Text = jzd(i) Then
+                    If Combo部屋名.Text = RoomNameList(i) Then
                         MessageBox.Show(ml.MSG_kga15, ml.TENJ_ss, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
                         Exit Sub
                     End If
@@ -154,12 +154,12 @@ Partial Public Class zokuseihensyu
             Else
                 i1 = 0
             End If
-            jzd(i1) = Combo部屋名.Text
+            RoomNameList(i1) = Combo部屋名.Text
             i1 = i1 + 1
 
 
             Combo部屋名.Items.Clear()
-            ' The file is always rewritten in full from jzd, not appended to.
+            ' The file is always rewritten in full from RoomNameList, not appended to.
             If Dir(ma.mh.KihonFolder & ml.ұ, FileAttribute.Normal) <> "" Then
                 File.Delete(ma.mh.KihonFolder & ml.ұ)
             End If
@@ -168,8 +168,8 @@ Partial Public Class zokuseihensyu
             If i1 = 0 Then
             Else
                 For i = 0 To i1 - 1
-                    PrintLine(FN, jzd(i))
-                    Combo部屋名.Items.Add(jzd(i))
+                    PrintLine(FN, RoomNameList(i))
+                    Combo部屋名.Items.Add(RoomNameList(i))
                 Next i
             End If
             Ch = New Integer(0) {}
@@ -177,7 +177,7 @@ Partial Public Class zokuseihensyu
             FileClose(Ch)
 
             ' i1 is at least 1 here, so this is the name just added.
-            Combo部屋名.Text = jzd(i1 - 1)
+            Combo部屋名.Text = RoomNameList(i1 - 1)
 
             My.Forms.maincad.List室名一覧.Items.Clear()
             FN = FreeFile()
@@ -202,7 +202,7 @@ Partial Public Class zokuseihensyu
             fnn = Dir(ma.mh.KihonFolder & ml.ұ, FileAttribute.Normal)
             If fnn <> "" Then
                 For i = 0 To 100
-                    If Combo部屋名.Text = jzd(i) Then
+                    If Combo部屋名.Text = RoomNameList(i) Then
                         Exit For
                     End If
                 Next i
@@ -223,13 +223,13 @@ Partial Public Class zokuseihensyu
             FileOpen(FN, ma.mh.KihonFolder & ml.ұ, OpenMode.Output)
             ' Every entry equal to the name is dropped, duplicates included.
             For i = 0 To 100
-                If jzd(i) = "" Then
+                If RoomNameList(i) = "" Then
                     Exit For
                 End If
-                If name1 = jzd(i) Then
+                If name1 = RoomNameList(i) Then
                 Else
-                    PrintLine(FN, jzd(i))
-                    Combo部屋名.Items.Add(jzd(i))
+                    PrintLine(FN, RoomNameList(i))
+                    Combo部屋名.Items.Add(RoomNameList(i))
                 End If
             Next i
             Ch = New Integer(0) {}
@@ -273,9 +273,9 @@ ERR_SUB:
                 Exit Sub
             End If
 
-            ' jzl is the divisor below, and zero in any of the three stops the rescale. Left unset
+            ' StoredNanameLength is the divisor below, and zero in any of the three stops the rescale. Left unset
             ' they compare equal to 0, so nothing changes until they hold lengths.
-            If (jzm = 0) Or (jzn = 0) Or (jzl = 0) Then
+            If (StoredXLength = 0) Or (StoredYLength = 0) Or (StoredNanameLength = 0) Then
                 Exit Sub
             End If
 
@@ -285,17 +285,17 @@ ERR_SUB:
             Text斜め軸長.Text = Val(Text斜め軸長.Text) + Val(Text斜め軸増減.Text)
             Text斜め軸増減.Text = ml.җ
 
-            ' Scales X and Y by the same ratio as the new diagonal to the stored one. With jzm 3,
-            ' jzn 4, jzl 5 and a new diagonal of 10, X becomes 6 and Y becomes 8. Math.Round
+            ' Scales X and Y by the same ratio as the new diagonal to the stored one. With StoredXLength 3,
+            ' StoredYLength 4, StoredNanameLength 5 and a new diagonal of 10, X becomes 6 and Y becomes 8. Math.Round
             ' rounds halves to even.
-            TextＸ方向長.Text = Format(Math.Round((jzm * Val(Text斜め軸長.Text)) / jzl), ml.җ)
-            TextＹ方向長.Text = Format(Math.Round((jzn * Val(Text斜め軸長.Text)) / jzl), ml.җ)
+            TextＸ方向長.Text = Format(Math.Round((StoredXLength * Val(Text斜め軸長.Text)) / StoredNanameLength), ml.җ)
+            TextＹ方向長.Text = Format(Math.Round((StoredYLength * Val(Text斜め軸長.Text)) / StoredNanameLength), ml.җ)
 
             ' The rounded lengths, cut to one decimal, become the base for the next step, so
             ' repeated steps scale from displayed values.
-            jzm = Fix(Val(TextＸ方向長.Text) * 10) / 10
-            jzn = Fix(Val(TextＹ方向長.Text) * 10) / 10
-            jzl = Fix(Val(Text斜め軸長.Text) * 10) / 10
+            StoredXLength = Fix(Val(TextＸ方向長.Text) * 10) / 10
+            StoredYLength = Fix(Val(TextＹ方向長.Text) * 10) / 10
+            StoredNanameLength = Fix(Val(Text斜め軸長.Text) * 10) / 10
 
         ElseIf sender.Tag = 1 Then
             ' Tags 1 to 3 store the current increments in defo.ZoGenChi, and tags 4 to 6 put them
@@ -449,7 +449,7 @@ ERR_SUB:
         ' are already applied by the handlers above, and closing runs the clean-up in b.
         Dim k As String
         If ma.mh.WorkStyle = 35 Then
-            kaf()
+            CalcSutiNyurokuCorners()
             Exit Sub
         End If
         ' A floor zone (WorkSentakuSyile 8) is written back to its row in the layout that B6
@@ -483,12 +483,12 @@ ERR_SUB:
 
     '計算：大きさ・基準座標・回転角度から四隅の座標を求める
     Private Sub Button計算_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button計算.Click
-        kaf()
+        CalcSutiNyurokuCorners()
     End Sub
 
     '呼出：床倍率合成の区画を読み出して合成欄を開く
     Private Sub Button呼出_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button呼出.Click
-        kaq()
+        FillGoseiZoneFields()
     End Sub
 
     '合成：ゾーン１と３、ゾーン２と４を合わせる

@@ -7,7 +7,7 @@ Partial Public Class zokuseihensyu
     ''' Rebuilds the floor zones beside the work wall: finds the wall's extent, sets the search
     ''' bands, then fills the zone fields and opens the compose panel.
     ''' </summary>
-    Private Sub kaq()   '旧壁用適用範囲のソース再現
+    Private Sub FillGoseiZoneFields()   '旧壁用適用範囲のソース再現
         Dim i, k As Integer
         Dim Kukaku As String = ""
 
@@ -50,18 +50,18 @@ Partial Public Class zokuseihensyu
                 End If
             Next
 
-            ' The band is pulled inward by SakuzuGosa + 10 from both ends. With jzh = 0 and 910
+            ' The band is pulled inward by SakuzuGosa + 10 from both ends. With KukakuSenY = 0 and 910
             ' and SakuzuGosa = 5, indices 0 and 1 get 895 and indices 2 and 3 get 15.
-            If jzh(0) < jzh(1) Then                       '主壁座標入れ替え
-                mh.YWidth3(0) = jzh(1) - mh.SakuzuGosa - 10
-                mh.YWidth3(1) = jzh(1) - mh.SakuzuGosa - 10
-                mh.YWidth3(2) = jzh(0) + mh.SakuzuGosa + 10
-                mh.YWidth3(3) = jzh(0) + mh.SakuzuGosa + 10
+            If KukakuSenY(0) < KukakuSenY(1) Then                       '主壁座標入れ替え
+                mh.YWidth3(0) = KukakuSenY(1) - mh.SakuzuGosa - 10
+                mh.YWidth3(1) = KukakuSenY(1) - mh.SakuzuGosa - 10
+                mh.YWidth3(2) = KukakuSenY(0) + mh.SakuzuGosa + 10
+                mh.YWidth3(3) = KukakuSenY(0) + mh.SakuzuGosa + 10
             Else
-                mh.YWidth3(0) = jzh(0) - mh.SakuzuGosa - 10
-                mh.YWidth3(1) = jzh(0) - mh.SakuzuGosa - 10
-                mh.YWidth3(2) = jzh(1) + mh.SakuzuGosa + 10
-                mh.YWidth3(3) = jzh(1) + mh.SakuzuGosa + 10
+                mh.YWidth3(0) = KukakuSenY(0) - mh.SakuzuGosa - 10
+                mh.YWidth3(1) = KukakuSenY(0) - mh.SakuzuGosa - 10
+                mh.YWidth3(2) = KukakuSenY(1) + mh.SakuzuGosa + 10
+                mh.YWidth3(3) = KukakuSenY(1) + mh.SakuzuGosa + 10
             End If
             ' ±100000 leaves the band open along X.
             mh.XWidth3(0) = -100000
@@ -151,16 +151,16 @@ Partial Public Class zokuseihensyu
 
             ' The index order is the reverse of the vertical case: indices 0 and 1 take the
             ' smaller end plus the margin.
-            If jzg(0) < jzg(1) Then
-                mh.XWidth3(0) = jzg(0) + mh.SakuzuGosa + 10
-                mh.XWidth3(1) = jzg(0) + mh.SakuzuGosa + 10
-                mh.XWidth3(2) = jzg(1) - mh.SakuzuGosa - 10
-                mh.XWidth3(3) = jzg(1) - mh.SakuzuGosa - 10
+            If KukakuSenX(0) < KukakuSenX(1) Then
+                mh.XWidth3(0) = KukakuSenX(0) + mh.SakuzuGosa + 10
+                mh.XWidth3(1) = KukakuSenX(0) + mh.SakuzuGosa + 10
+                mh.XWidth3(2) = KukakuSenX(1) - mh.SakuzuGosa - 10
+                mh.XWidth3(3) = KukakuSenX(1) - mh.SakuzuGosa - 10
             Else
-                mh.XWidth3(0) = jzg(1) + mh.SakuzuGosa + 10
-                mh.XWidth3(1) = jzg(1) + mh.SakuzuGosa + 10
-                mh.XWidth3(2) = jzg(0) - mh.SakuzuGosa - 10
-                mh.XWidth3(3) = jzg(0) - mh.SakuzuGosa - 10
+                mh.XWidth3(0) = KukakuSenX(1) + mh.SakuzuGosa + 10
+                mh.XWidth3(1) = KukakuSenX(1) + mh.SakuzuGosa + 10
+                mh.XWidth3(2) = KukakuSenX(0) - mh.SakuzuGosa - 10
+                mh.XWidth3(3) = KukakuSenX(0) - mh.SakuzuGosa - 10
             End If
             mh.YWidth3(0) = -100000
             mh.YWidth3(1) = 100000
@@ -219,7 +219,7 @@ Partial Public Class zokuseihensyu
         End If
     End Sub
 
-    Private Sub Bm(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button呼出2.Click
+    Private Sub Button呼出2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button呼出2.Click
         ' Toggles the distance and brace panel between 445 and 290 wide.
         If Button呼出2.Text = ml.ґ() Then
             Me.Width = 445
@@ -237,7 +237,7 @@ Partial Public Class zokuseihensyu
                 Buttonエリア入替.Visible = False
             End If
 
-            kar()
+            FindKukakuSenRange()
 
         ElseIf Button呼出2.Text = ml.ң() Then
             Me.Width = 290
@@ -258,9 +258,9 @@ Partial Public Class zokuseihensyu
 
     ''' <summary>
     ''' Finds the two distinct floor-division coordinates of the selected wall line and stores them
-    ''' in jzw(1) &lt; jzw(2).
+    ''' in KukakuSenRange(1) &lt; KukakuSenRange(2).
     ''' </summary>
-    Private Sub kar()       '床用火打壁用適用範囲座標線選択
+    Private Sub FindKukakuSenRange()       '床用火打壁用適用範囲座標線選択
         Dim ha, f, e As Integer
         Dim gly(4), glo As Single
         glo = 0
@@ -270,11 +270,11 @@ Partial Public Class zokuseihensyu
         gly(3) = 0
         gly(4) = 0
         ' Cleared first; only the two-value path below writes them again.
-        jzw(1) = 0
-        jzw(2) = 0
+        KukakuSenRange(1) = 0
+        KukakuSenRange(2) = 0
 
         HekiKukakuSen代入()
-        kat()
+        CalcKukakuRinkaku()
 
         ' If HekisenNO is not 4, or YukaKukakuHoko is neither 1 nor 2 (ha stays 0), the selection
         ' is rejected with the message.
@@ -324,11 +324,11 @@ rabel3:
             If ha = 2 Then
                 Button床区画線変更.Enabled = True
                 If gly(1) < gly(2) Then
-                    jzw(1) = gly(1)
-                    jzw(2) = gly(2)
+                    KukakuSenRange(1) = gly(1)
+                    KukakuSenRange(2) = gly(2)
                 Else
-                    jzw(1) = gly(2)
-                    jzw(2) = gly(1)
+                    KukakuSenRange(1) = gly(2)
+                    KukakuSenRange(2) = gly(1)
                 End If
             Else
                 Button床区画線変更.Enabled = False

@@ -314,7 +314,7 @@ End Sub
     ''' rinkaku0(2) the lowest and highest coordinate across the zones (X for YukaKukakuHoko 1, Y
     ''' for 2), the two sides that Button床区画線変更 measures from.
     ''' </summary>
-    Private Sub kat()
+    Private Sub CalcKukakuRinkaku()
         Dim f As Integer
         Dim n As Integer
         ReDim rinkaku0(2)

@@ -58,16 +58,16 @@ Partial Public Class zokuseihensyu
         If CadData(WWorkLine, 6) = 1 Then
             ' Compare the ends so the upper bound always comes from the larger one, whatever their
             ' order.
-            If jzh(0) < jzh(1) Then
-                YWidth3(0) = jzh(1) - SakuzuGosa - 10
-                YWidth3(1) = jzh(1) - SakuzuGosa - 10
-                YWidth3(2) = jzh(0) + SakuzuGosa + 10
-                YWidth3(3) = jzh(0) + SakuzuGosa + 10
+            If KukakuSenY(0) < KukakuSenY(1) Then
+                YWidth3(0) = KukakuSenY(1) - SakuzuGosa - 10
+                YWidth3(1) = KukakuSenY(1) - SakuzuGosa - 10
+                YWidth3(2) = KukakuSenY(0) + SakuzuGosa + 10
+                YWidth3(3) = KukakuSenY(0) + SakuzuGosa + 10
             Else
-                YWidth3(0) = jzh(0) - SakuzuGosa - 10
-                YWidth3(1) = jzh(0) - SakuzuGosa - 10
-                YWidth3(2) = jzh(1) + SakuzuGosa + 10
-                YWidth3(3) = jzh(1) + SakuzuGosa + 10
+                YWidth3(0) = KukakuSenY(0) - SakuzuGosa - 10
+                YWidth3(1) = KukakuSenY(0) - SakuzuGosa - 10
+                YWidth3(2) = KukakuSenY(1) + SakuzuGosa + 10
+                YWidth3(3) = KukakuSenY(1) + SakuzuGosa + 10
             End If
             ' ±100000 puts practically no limit on the other axis.
             XWidth3(0) = -100000
@@ -102,18 +102,18 @@ Partial Public Class zokuseihensyu
                 Text合成ゾーン４距離.Text = Format(Math.Abs(XWidth1(6) - XWidth1(7)), ML.җ)
             End If
         ElseIf CadData(WWorkLine, 6) = 2 Then
-            ' Direction 2 is direction 1 with the axes swapped: limit X to the span of jzg and
+            ' Direction 2 is direction 1 with the axes swapped: limit X to the span of KukakuSenX and
             ' leave Y open.
-            If jzg(0) < jzg(1) Then
-                XWidth3(0) = jzg(0) + SakuzuGosa + 10
-                XWidth3(1) = jzg(0) + SakuzuGosa + 10
-                XWidth3(2) = jzg(1) - SakuzuGosa - 10
-                XWidth3(3) = jzg(1) - SakuzuGosa - 10
+            If KukakuSenX(0) < KukakuSenX(1) Then
+                XWidth3(0) = KukakuSenX(0) + SakuzuGosa + 10
+                XWidth3(1) = KukakuSenX(0) + SakuzuGosa + 10
+                XWidth3(2) = KukakuSenX(1) - SakuzuGosa - 10
+                XWidth3(3) = KukakuSenX(1) - SakuzuGosa - 10
             Else
-                XWidth3(0) = jzg(1) + SakuzuGosa + 10
-                XWidth3(1) = jzg(1) + SakuzuGosa + 10
-                XWidth3(2) = jzg(0) - SakuzuGosa - 10
-                XWidth3(3) = jzg(0) - SakuzuGosa - 10
+                XWidth3(0) = KukakuSenX(1) + SakuzuGosa + 10
+                XWidth3(1) = KukakuSenX(1) + SakuzuGosa + 10
+                XWidth3(2) = KukakuSenX(0) - SakuzuGosa - 10
+                XWidth3(3) = KukakuSenX(0) - SakuzuGosa - 10
             End If
             YWidth3(0) = -100000
             YWidth3(1) = 100000
@@ -144,23 +144,23 @@ Partial Public Class zokuseihensyu
 
     End Sub
     '全体壁倍率チェック
-    Private Sub kau()
+    Private Sub CheckGoseiZone3()
         ' Set to 1 only when composite zone 3 has a non-zero width.
         Dim gosei3Ari As Integer = 0
 
         ' This builds the same bands as the reset button, so the zone widths agree with what that
         ' form shows.
         If CadData(WWorkLine, 6) = 1 Then
-            If jzh(0) < jzh(1) Then
-                YWidth3(0) = jzh(1) - SakuzuGosa - 10
-                YWidth3(1) = jzh(1) - SakuzuGosa - 10
-                YWidth3(2) = jzh(0) + SakuzuGosa + 10
-                YWidth3(3) = jzh(0) + SakuzuGosa + 10
+            If KukakuSenY(0) < KukakuSenY(1) Then
+                YWidth3(0) = KukakuSenY(1) - SakuzuGosa - 10
+                YWidth3(1) = KukakuSenY(1) - SakuzuGosa - 10
+                YWidth3(2) = KukakuSenY(0) + SakuzuGosa + 10
+                YWidth3(3) = KukakuSenY(0) + SakuzuGosa + 10
             Else
-                YWidth3(0) = jzh(0) - SakuzuGosa - 10
-                YWidth3(1) = jzh(0) - SakuzuGosa - 10
-                YWidth3(2) = jzh(1) + SakuzuGosa + 10
-                YWidth3(3) = jzh(1) + SakuzuGosa + 10
+                YWidth3(0) = KukakuSenY(0) - SakuzuGosa - 10
+                YWidth3(1) = KukakuSenY(0) - SakuzuGosa - 10
+                YWidth3(2) = KukakuSenY(1) + SakuzuGosa + 10
+                YWidth3(3) = KukakuSenY(1) + SakuzuGosa + 10
             End If
             XWidth3(0) = -100000
             XWidth3(1) = 100000
@@ -183,16 +183,16 @@ Partial Public Class zokuseihensyu
 
 
         ElseIf CadData(WWorkLine, 6) = 2 Then
-            If jzg(0) < jzg(1) Then
-                XWidth3(0) = jzg(0) + SakuzuGosa + 10
-                XWidth3(1) = jzg(0) + SakuzuGosa + 10
-                XWidth3(2) = jzg(1) - SakuzuGosa - 10
-                XWidth3(3) = jzg(1) - SakuzuGosa - 10
+            If KukakuSenX(0) < KukakuSenX(1) Then
+                XWidth3(0) = KukakuSenX(0) + SakuzuGosa + 10
+                XWidth3(1) = KukakuSenX(0) + SakuzuGosa + 10
+                XWidth3(2) = KukakuSenX(1) - SakuzuGosa - 10
+                XWidth3(3) = KukakuSenX(1) - SakuzuGosa - 10
             Else
-                XWidth3(0) = jzg(1) + SakuzuGosa + 10
-                XWidth3(1) = jzg(1) + SakuzuGosa + 10
-                XWidth3(2) = jzg(0) - SakuzuGosa - 10
-                XWidth3(3) = jzg(0) - SakuzuGosa - 10
+                XWidth3(0) = KukakuSenX(1) + SakuzuGosa + 10
+                XWidth3(1) = KukakuSenX(1) + SakuzuGosa + 10
+                XWidth3(2) = KukakuSenX(0) - SakuzuGosa - 10
+                XWidth3(3) = KukakuSenX(0) - SakuzuGosa - 10
             End If
             YWidth3(0) = -100000
             YWidth3(1) = 100000
@@ -213,7 +213,7 @@ Partial Public Class zokuseihensyu
 
         '合成ゾーン３の倍率チェック
         If gosei3Ari = 1 Then
-            Call kaq()
+            Call FillGoseiZoneFields()
 
             ' Once the zone 3 check has run, both groups are hidden and the user is told with a
             ' message.

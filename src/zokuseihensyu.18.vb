@@ -3,11 +3,11 @@ Partial Public Class zokuseihensyu
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' tpi and yw are the inputs to HiutiSanteiSub; tpj and wcjx hold its results.
+    ''' HiutiKindIndex and yw are the inputs to HiutiSanteiSub; HiutiTableIndex and HiutiCoefficient hold its results.
     ''' </summary>
-    Dim tpi As Integer
-    Dim tpj As Integer
-    Dim wcjx As Single
+    Dim HiutiKindIndex As Integer
+    Dim HiutiTableIndex As Integer
+    Dim HiutiCoefficient As Single
     Dim yw As Single
 
     ''' <summary>
@@ -313,106 +313,106 @@ Partial Public Class zokuseihensyu
     End Sub
 
     ''' <summary>
-    ''' Maps tpi and yw to a table index tpj and a coefficient wcjx, then writes the matching info
-    ''' text. tpi 0 to 2 and 3 to 5 form two groups that share the same coefficients but use
+    ''' Maps HiutiKindIndex and yw to a table index HiutiTableIndex and a coefficient HiutiCoefficient, then writes the matching info
+    ''' text. HiutiKindIndex 0 to 2 and 3 to 5 form two groups that share the same coefficients but use
     ''' separate index ranges, 21 to 29 and 30 to 38.
     ''' </summary>
     Public Sub HiutiSanteiSub()
 
         Dim Hs(3) As Object
 
-        ' In this group yw picks the band (up to 2.5, up to 3.3, up to 5.0) and tpi the column, so
-        ' tpj is 21 + 3 × band + tpi. Example: tpi 1 and yw 3.0 give band 1, tpj 25, wcjx 0.36.
-        If (tpi < 3) Then
+        ' In this group yw picks the band (up to 2.5, up to 3.3, up to 5.0) and HiutiKindIndex the column, so
+        ' HiutiTableIndex is 21 + 3 × band + HiutiKindIndex. Example: HiutiKindIndex 1 and yw 3.0 give band 1, HiutiTableIndex 25, HiutiCoefficient 0.36.
+        If (HiutiKindIndex < 3) Then
             If yw <= 2.5 Then
-                If tpi = 0 Then
-                    tpj = 21
-                    wcjx = 0.8
-                ElseIf tpi = 1 Then
-                    tpj = 22
-                    wcjx = 0.6
+                If HiutiKindIndex = 0 Then
+                    HiutiTableIndex = 21
+                    HiutiCoefficient = 0.8
+                ElseIf HiutiKindIndex = 1 Then
+                    HiutiTableIndex = 22
+                    HiutiCoefficient = 0.6
                 Else
-                    tpj = 23
-                    wcjx = 0.5
+                    HiutiTableIndex = 23
+                    HiutiCoefficient = 0.5
                 End If
             ElseIf yw <= 3.3 Then
                 ' This band's coefficients are the first band's times 0.6, e.g. 0.8 × 0.6 = 0.48.
-                If tpi = 0 Then
-                    tpj = 24
-                    wcjx = 0.48
-                ElseIf tpi = 1 Then
-                    tpj = 25
-                    wcjx = 0.36
+                If HiutiKindIndex = 0 Then
+                    HiutiTableIndex = 24
+                    HiutiCoefficient = 0.48
+                ElseIf HiutiKindIndex = 1 Then
+                    HiutiTableIndex = 25
+                    HiutiCoefficient = 0.36
                 Else
-                    tpj = 26
-                    wcjx = 0.3
+                    HiutiTableIndex = 26
+                    HiutiCoefficient = 0.3
                 End If
             ElseIf yw <= 5.0 Then
                 ' This band's coefficients are the first band's times 0.3, e.g. 0.6 × 0.3 = 0.18.
-                If tpi = 0 Then
-                    tpj = 27
-                    wcjx = 0.24
-                ElseIf tpi = 1 Then
-                    tpj = 28
-                    wcjx = 0.18
+                If HiutiKindIndex = 0 Then
+                    HiutiTableIndex = 27
+                    HiutiCoefficient = 0.24
+                ElseIf HiutiKindIndex = 1 Then
+                    HiutiTableIndex = 28
+                    HiutiCoefficient = 0.18
                 Else
-                    tpj = 29
-                    wcjx = 0.15
+                    HiutiTableIndex = 29
+                    HiutiCoefficient = 0.15
                 End If
             Else
-                ' yw above 5.0 is outside the table, and tpj 0 with wcjx 0 marks no coefficient.
-                tpj = 0
-                wcjx = 0.0
+                ' yw above 5.0 is outside the table, and HiutiTableIndex 0 with HiutiCoefficient 0 marks no coefficient.
+                HiutiTableIndex = 0
+                HiutiCoefficient = 0.0
             End If
         Else
-            ' Here tpj is 30 + 3 × band + (tpi − 3). Example: tpi 4 and yw 4.0 give band 2, tpj
-            ' 37, wcjx 0.18.
+            ' Here HiutiTableIndex is 30 + 3 × band + (HiutiKindIndex − 3). Example: HiutiKindIndex 4 and yw 4.0 give band 2, HiutiTableIndex
+            ' 37, HiutiCoefficient 0.18.
             If yw <= 2.5 Then
-                If tpi = 3 Then
-                    tpj = 30
-                    wcjx = 0.8
-                ElseIf tpi = 4 Then
-                    tpj = 31
-                    wcjx = 0.6
+                If HiutiKindIndex = 3 Then
+                    HiutiTableIndex = 30
+                    HiutiCoefficient = 0.8
+                ElseIf HiutiKindIndex = 4 Then
+                    HiutiTableIndex = 31
+                    HiutiCoefficient = 0.6
                 Else
-                    tpj = 32
-                    wcjx = 0.5
+                    HiutiTableIndex = 32
+                    HiutiCoefficient = 0.5
                 End If
             ElseIf yw <= 3.3 Then
-                If tpi = 3 Then
-                    tpj = 33
-                    wcjx = 0.48
-                ElseIf tpi = 4 Then
-                    tpj = 34
-                    wcjx = 0.36
+                If HiutiKindIndex = 3 Then
+                    HiutiTableIndex = 33
+                    HiutiCoefficient = 0.48
+                ElseIf HiutiKindIndex = 4 Then
+                    HiutiTableIndex = 34
+                    HiutiCoefficient = 0.36
                 Else
-                    tpj = 35
-                    wcjx = 0.3
+                    HiutiTableIndex = 35
+                    HiutiCoefficient = 0.3
                 End If
             ElseIf yw <= 5.0 Then
-                If tpi = 3 Then
-                    tpj = 36
-                    wcjx = 0.24
-                ElseIf tpi = 4 Then
-                    tpj = 37
-                    wcjx = 0.18
+                If HiutiKindIndex = 3 Then
+                    HiutiTableIndex = 36
+                    HiutiCoefficient = 0.24
+                ElseIf HiutiKindIndex = 4 Then
+                    HiutiTableIndex = 37
+                    HiutiCoefficient = 0.18
                 Else
-                    tpj = 38
-                    wcjx = 0.15
+                    HiutiTableIndex = 38
+                    HiutiCoefficient = 0.15
                 End If
             Else
-                tpj = 0
-                wcjx = 0.0
+                HiutiTableIndex = 0
+                HiutiCoefficient = 0.0
             End If
         End If
 
-        ' For a tpi outside 0 to 5 no branch matches and Hs stays Nothing, which the & operator
+        ' For a HiutiKindIndex outside 0 to 5 no branch matches and Hs stays Nothing, which the & operator
         ' joins as empty text.
-        If tpi = 0 Or tpi = 3 Then
+        If HiutiKindIndex = 0 Or HiutiKindIndex = 3 Then
             Hs(0) = ml.甲 : Hs(1) = ml.夫 : Hs(2) = ml.梁 : Hs(3) = ml.雨
-        ElseIf tpi = 1 Or tpi = 4 Then
+        ElseIf HiutiKindIndex = 1 Or HiutiKindIndex = 4 Then
             Hs(0) = ml.注 : Hs(1) = ml.防 : Hs(2) = ml.鉄 : Hs(3) = ml.火
-        ElseIf tpi = 2 Or tpi = 5 Then
+        ElseIf HiutiKindIndex = 2 Or HiutiKindIndex = 5 Then
             Hs(0) = ml.外 : Hs(1) = ml.屋 : Hs(2) = ml.区 : Hs(3) = ml.そ
         End If
 

@@ -4,22 +4,22 @@ Partial Public Class zokuseihensyu
 #Region "変数"
 
     Private jlh As System.ComponentModel.IContainer        ' Required by the Windows Form Designer
-    Private jza(4) As Object        'データ開始位置（1）
-    Private jzb(4) As Object        'データ開始位置（2）
+    Private LastShownSelection(4) As Object        'データ開始位置（1）
+    Private SutiNyurokuEnds(4) As Object        'データ開始位置（2）
 
-    Private jzd(100) As String      '作図データ文字列
+    Private RoomNameList(100) As String      '作図データ文字列
 
-    Private jzg(7) As Object        '壁種類_木材
-    Private jzh(7) As Object        '壁種類_木材
-    Private jzi(1) As Object        '壁種類_合板
-    Private jzj(1) As Object        '壁種類_合板
+    Private KukakuSenX(7) As Object        '壁種類_木材
+    Private KukakuSenY(7) As Object        '壁種類_木材
+    Private KukakuSpanX(1) As Object        '壁種類_合板
+    Private KukakuSpanY(1) As Object        '壁種類_合板
     ''' <summary>
     ''' Two rows of eight.
     ''' </summary>
-    Private jzr(1, 7) As Object     '筋違寸法格納先配列（0:左上、1:右下）
+    Private SutiNyurokuCornerPoints(1, 7) As Object     '筋違寸法格納先配列（0:左上、1:右下）
     Private jzv As Boolean = False
 
-    Private jzw(2) As Object        '土台寸法（0:柱3.5寸、1:柱4寸柱3.5寸）
+    Private KukakuSenRange(2) As Object        '土台寸法（0:柱3.5寸、1:柱4寸柱3.5寸）
     Private jzy As Object = 0       '片流れ寸法(0:標準、4寸)
     Private jzz(4) As Object        '胴差の寸法（小屋、階）
 
@@ -29,7 +29,7 @@ Partial Public Class zokuseihensyu
 #End Region
 
     Public Sub New()
-        tps()
+        InitializeComponent()
     End Sub
 
     'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。

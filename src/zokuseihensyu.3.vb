@@ -7,7 +7,7 @@ Partial Public Class zokuseihensyu
     ''' branch, or kind 2 with a WorkStyle other than 6, gets only the shared setup and keeps the
     ''' designer size and position.
     ''' </summary>
-    Private Sub B6(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub zokuseihensyu_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim i As Integer
         Dim WZAI1$ = ""
         Dim WZAI2$ = ""
@@ -18,7 +18,7 @@ Partial Public Class zokuseihensyu
         ' therefore leaves the affected control as it was instead of stopping the load.
         On Error Resume Next
         ToolTip1.ShowAlways = True
-        jzk = True
+        FormLoaded = True
         ' The main form's Timer2 is stopped when this dialog loads, and nothing in this handler
         ' starts it again.
         maincad.Timer2.Enabled = False
@@ -28,8 +28,8 @@ Partial Public Class zokuseihensyu
         Group通芯名.Visible = False
         Group接合金物.Visible = False
         For i = 0 To 7
-            jzr(0, i) = 0
-            jzr(1, i) = 0
+            SutiNyurokuCornerPoints(0, i) = 0
+            SutiNyurokuCornerPoints(1, i) = 0
         Next
         Text回転角度.Text = ""
         Text任意軸名.Text = ""
@@ -979,20 +979,20 @@ Partial Public Class zokuseihensyu
             Label金符47.Text = KanaITIRAN(0, 8)
             Label金符56.Text = KanaITIRAN(0, 9)
             Label金符56超.Text = KanaITIRAN(0, 10)
-            ' Point elements carry one coordinate, so the second x and y slots of jza are zeroed.
+            ' Point elements carry one coordinate, so the second x and y slots of LastShownSelection are zeroed.
             If CadData(WWorkLine, 0) = 6 Then
-                jza(0) = WWxx1
-                jza(1) = 0
-                jza(2) = WWyy1
-                jza(3) = 0
+                LastShownSelection(0) = WWxx1
+                LastShownSelection(1) = 0
+                LastShownSelection(2) = WWyy1
+                LastShownSelection(3) = 0
                 TextＸ座標基準.Text = Format(WWxx1, ml.җ())
                 TextＹ座標基準.Text = Format(WWyy1, ml.җ())
                 Group基準座標.Visible = True
             ElseIf CadData(WWorkLine, 0) = 400 Then  '20130904
-                jza(0) = WWxx1
-                jza(1) = 0
-                jza(2) = WWyy1
-                jza(3) = 0
+                LastShownSelection(0) = WWxx1
+                LastShownSelection(1) = 0
+                LastShownSelection(2) = WWyy1
+                LastShownSelection(3) = 0
                 Group接合金物.Visible = True
                 ' The stored hardware is matched by its label text against KanaITIRAN row 0,
                 ' entries 1 to 9. Entries 0 and 10 are shown as labels, but no radio is checked
@@ -1007,10 +1007,10 @@ Partial Public Class zokuseihensyu
                 If CadData(WWorkLine, 10) = KanaITIRAN(0, 8) Then Radio接金47.Checked = True
                 If CadData(WWorkLine, 10) = KanaITIRAN(0, 9) Then Radio接金56.Checked = True
             ElseIf CadData(WWorkLine, 0) = 8 Then
-                jza(0) = WWxx1
-                jza(1) = 0
-                jza(2) = WWyy1
-                jza(3) = 0
+                LastShownSelection(0) = WWxx1
+                LastShownSelection(1) = 0
+                LastShownSelection(2) = WWyy1
+                LastShownSelection(3) = 0
                 Group胴差し柱接合.Visible = True
                 Label出隅１.Text = ""
                 Label出隅２.Text = ""
@@ -1126,11 +1126,11 @@ Partial Public Class zokuseihensyu
             If Kijunten = 5 Then Radio基準ＲＵ.Checked = True
             If Kijunten = 4 Then Radio基準ＲＭ.Checked = True
             If Kijunten = 6 Then Radio基準ＲＤ.Checked = True
-            ' Both endpoints are kept in jza in the order x1, x2, y1, y2.
-            jza(0) = WWxx1
-            jza(1) = WWxx2
-            jza(2) = WWyy1
-            jza(3) = WWyy2
+            ' Both endpoints are kept in LastShownSelection in the order x1, x2, y1, y2.
+            LastShownSelection(0) = WWxx1
+            LastShownSelection(1) = WWxx2
+            LastShownSelection(2) = WWyy1
+            LastShownSelection(3) = WWyy2
             Exit Sub
         End If
         If WorkSentakuSyile = 6 Then
@@ -1157,21 +1157,21 @@ Partial Public Class zokuseihensyu
             Button3.Enabled = False
             Button6.Enabled = False
             Button7.Enabled = False
-            ' Outside WorkStyle 35 the corners go into jza and 基準位置表示 is called before the layout. In
+            ' Outside WorkStyle 35 the corners go into LastShownSelection and 基準位置表示 is called before the layout. In
             ' WorkStyle 35 the form is widened to 416 and the rotation and tatami groups are
             ' added.
             If WorkStyle <> 35 Then
                 ' With KaitenChk set, the stored corners are cleared to 0 instead of copied.
                 If KaitenChk = True Then
-                    jza(0) = 0
-                    jza(1) = 0
-                    jza(2) = 0
-                    jza(3) = 0
+                    LastShownSelection(0) = 0
+                    LastShownSelection(1) = 0
+                    LastShownSelection(2) = 0
+                    LastShownSelection(3) = 0
                 Else
-                    jza(0) = WWxx1
-                    jza(1) = WWxx2
-                    jza(2) = WWyy1
-                    jza(3) = WWyy2
+                    LastShownSelection(0) = WWxx1
+                    LastShownSelection(1) = WWxx2
+                    LastShownSelection(2) = WWyy1
+                    LastShownSelection(3) = WWyy2
                 End If
                 Call 基準位置表示()
 
@@ -1351,8 +1351,8 @@ Partial Public Class zokuseihensyu
             Button計算.Left = Group床区画.Left + Group床区画.Width - Button計算.Width - 10
             Label区画線間距離.Text = ""
             Label最短距離.Text = ""
-            ' For floor zones, jza(0) holds the row index rather than a coordinate.
-            jza(0) = WWorkLine
+            ' For floor zones, LastShownSelection(0) holds the row index rather than a coordinate.
+            LastShownSelection(0) = WWorkLine
             Text区画名称.Text = CadData(WWorkLine, 5)
             ' Column 11 may hold two distances split by the khh() separator. The part before it
             ' goes to Text最短距離２ and the part after to Text最短距離１. A single value goes to Text最短距離２
@@ -1519,9 +1519,9 @@ Partial Public Class zokuseihensyu
             End If
             Text区画面積.Text = Format(Val(CadData(WWorkLine, 10)), ml.kfa())
 
-            Call kao()
+            Call FindKukakuSenBounds()
 
-            ' Column 6 gives the section direction. Values 1 and 2 swap the roles of jzg and jzh
+            ' Column 6 gives the section direction. Values 1 and 2 swap the roles of KukakuSenX and KukakuSenY
             ' and use different label texts.
             If CadData(WWorkLine, 6) = 1 Then
                 Label60.Text = ml.kkh()
@@ -1534,25 +1534,25 @@ Partial Public Class zokuseihensyu
                 Label71.Text = ml.kko()
                 Label70.Text = ml.kkp()
                 Label72.Text = ml.kkq()
-                Label区画線間距離.Text = Math.Abs(jzh(0) - jzh(1))
+                Label区画線間距離.Text = Math.Abs(KukakuSenY(0) - KukakuSenY(1))
                 ' Each side's span is a single segment when its extra pair of values is equal, and
-                ' otherwise the sum of two segments. The larger of jzi(0) and jzi(1) is shown. For
+                ' otherwise the sum of two segments. The larger of KukakuSpanX(0) and KukakuSpanX(1) is shown. For
                 ' example, 3640 against 2730 + 1820 = 4550 shows 4550, and the same figure seeds
                 ' Text壁線方向距離変更.
-                If jzg(4) = jzg(5) Then
-                    jzi(0) = Math.Abs(jzg(0) - jzg(1))
+                If KukakuSenX(4) = KukakuSenX(5) Then
+                    KukakuSpanX(0) = Math.Abs(KukakuSenX(0) - KukakuSenX(1))
                 Else
-                    jzi(0) = Math.Abs(jzg(0) - jzg(1)) + Math.Abs(jzg(4) - jzg(5))
+                    KukakuSpanX(0) = Math.Abs(KukakuSenX(0) - KukakuSenX(1)) + Math.Abs(KukakuSenX(4) - KukakuSenX(5))
                 End If
-                If jzg(6) = jzg(7) Then
-                    jzi(1) = Math.Abs(jzg(2) - jzg(3))
+                If KukakuSenX(6) = KukakuSenX(7) Then
+                    KukakuSpanX(1) = Math.Abs(KukakuSenX(2) - KukakuSenX(3))
                 Else
-                    jzi(1) = Math.Abs(jzg(2) - jzg(3)) + Math.Abs(jzg(6) - jzg(7))
+                    KukakuSpanX(1) = Math.Abs(KukakuSenX(2) - KukakuSenX(3)) + Math.Abs(KukakuSenX(6) - KukakuSenX(7))
                 End If
-                If jzi(0) < jzi(1) Then
-                    Label最短距離.Text = jzi(1)
+                If KukakuSpanX(0) < KukakuSpanX(1) Then
+                    Label最短距離.Text = KukakuSpanX(1)
                 Else
-                    Label最短距離.Text = jzi(0)
+                    Label最短距離.Text = KukakuSpanX(0)
                 End If
                 Radio壁線方向基点1.Text = ml.kjd()
                 Radio壁線方向基点2.Text = ml.kje()
@@ -1568,34 +1568,34 @@ Partial Public Class zokuseihensyu
                 Label71.Text = ml.kky()
                 Label70.Text = ml.kkz()
                 Label72.Text = ml.kla()
-                Label区画線間距離.Text = Math.Abs(jzg(0) - jzg(1))
-                ' The same rule applies for direction 2, using jzh and jzj.
-                If jzh(4) = jzh(5) Then
-                    jzj(0) = Math.Abs(jzh(0) - jzh(1))
+                Label区画線間距離.Text = Math.Abs(KukakuSenX(0) - KukakuSenX(1))
+                ' The same rule applies for direction 2, using KukakuSenY and KukakuSpanY.
+                If KukakuSenY(4) = KukakuSenY(5) Then
+                    KukakuSpanY(0) = Math.Abs(KukakuSenY(0) - KukakuSenY(1))
                 Else
-                    jzj(0) = Math.Abs(jzh(0) - jzh(1)) + Math.Abs(jzh(4) - jzh(5))
+                    KukakuSpanY(0) = Math.Abs(KukakuSenY(0) - KukakuSenY(1)) + Math.Abs(KukakuSenY(4) - KukakuSenY(5))
                 End If
-                If jzh(6) = jzh(7) Then
-                    jzj(1) = Math.Abs(jzh(2) - jzh(3))
+                If KukakuSenY(6) = KukakuSenY(7) Then
+                    KukakuSpanY(1) = Math.Abs(KukakuSenY(2) - KukakuSenY(3))
                 Else
-                    jzj(1) = Math.Abs(jzh(2) - jzh(3)) + Math.Abs(jzh(6) - jzh(7))
+                    KukakuSpanY(1) = Math.Abs(KukakuSenY(2) - KukakuSenY(3)) + Math.Abs(KukakuSenY(6) - KukakuSenY(7))
                 End If
-                If jzj(0) < jzj(1) Then
-                    Label最短距離.Text = jzj(1)
+                If KukakuSpanY(0) < KukakuSpanY(1) Then
+                    Label最短距離.Text = KukakuSpanY(1)
                 Else
-                    Label最短距離.Text = jzj(0)
+                    Label最短距離.Text = KukakuSpanY(0)
                 End If
                 Radio壁線方向基点1.Text = ml.kjf()
                 Radio壁線方向基点2.Text = ml.kjg()
                 Text壁線方向距離変更.Text = Label最短距離.Text
             End If
-            ' Column 12 is read again to choose between kau and kaq by the same empty-or-kfb()
+            ' Column 12 is read again to choose between CheckGoseiZone3 and FillGoseiZoneFields by the same empty-or-kfb()
             ' test used above.
             WZAI1 = CadData(WWorkLine, 12)
             If WZAI1 = ml.kfb() Or WZAI1 = "" Then
-                Call kau()
+                Call CheckGoseiZone3()
             Else
-                Call kaq()
+                Call FillGoseiZoneFields()
             End If
             Radio壁線方向基点1.Checked = True
             ' The chosen base point is highlighted in light cyan, RGB 192, 255, 255.

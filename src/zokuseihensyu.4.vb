@@ -1,13 +1,13 @@
 Partial Public Class zokuseihensyu
     Inherits System.Windows.Forms.Form
 
-    Private jzk As Boolean
+    Private FormLoaded As Boolean
 
     Private Sub b(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim work As String = ""
-        ' When WorkStyle is 35, the menus are restored instead in the ElseIf jzk branch further
+        ' When WorkStyle is 35, the menus are restored instead in the ElseIf FormLoaded branch further
         ' down.
-        If mh.WorkStyle <> 35 And jzk = True Then
+        If mh.WorkStyle <> 35 And FormLoaded = True Then
             My.Forms.maincad.ファイルToolStripMenuItem.Enabled = True
             If mh.KOJIFOLDACount > 0 Then
                 My.Forms.maincad.読込履歴ToolStripMenuItem.Enabled = True
@@ -37,17 +37,17 @@ Partial Public Class zokuseihensyu
         Else
             If mh.WorkStyle <> 35 Then
                 If mh.WorkSentakuSyile = 1 Then
-                    kah()
+                    ClearKabeHighlight()
                 ElseIf mh.WorkSentakuSyile = 9 Then
-                    kai()
+                    ClearJunTairyokuKabeHighlight()
                 ElseIf mh.WorkSentakuSyile = 8 Then
-                    kaj()
+                    ClearYukaKukakuHighlight()
                 ElseIf mh.WorkSentakuSyile = 11 Then
-                    tpu()
+                    ClearYukaGoseiHighlight()
                 ElseIf mh.WorkSentakuSyile = 4 Then
-                    kal()
+                    ClearHariHighlight()
                 ElseIf mh.WorkSentakuSyile = 20 Then
-                    kam()
+                    ClearBunkatuSelection()
                 ElseIf mh.WorkSentakuSyile = 2 And mh.WorkStyle = 6 Then
                     If mh.ToriSinHen = ml.kjj Then
                         ' Answering No selects the environment-settings axis-name item and clears
@@ -61,8 +61,8 @@ Partial Public Class zokuseihensyu
                     My.Forms.maincad.Group原点.Enabled = True
                     My.Forms.maincad.RadioButtonＸ方向.Checked = True
                 Else
-                    kak()
-                    kah()
+                    ClearHasiraHighlight()
+                    ClearKabeHighlight()
                 End If
                 If mh.WorkStyle = 6 Then
                     If mh.WorkSentakuSyile = 1 Then
@@ -92,7 +92,7 @@ Partial Public Class zokuseihensyu
                         My.Forms.maincad.ToolStripStatusLabel1.Text = ml.kjr
                     End If
                 End If
-            ElseIf jzk = True Then
+            ElseIf FormLoaded = True Then
                 My.Forms.maincad.RadioButton選択.Checked = True
                 mh.drawFlag = False
                 If mh.WorkSentakuSyile = 1 Then
@@ -205,27 +205,27 @@ Partial Public Class zokuseihensyu
         ' The redraw comes last, after every flag above has been reset.
         My.Forms.maincad.GamenSaihyoji()
     End Sub
-    Private Sub kaf()
+    Private Sub CalcSutiNyurokuCorners()
         Dim angleRad As Object
         Dim i As Integer
         Dim cosValue As Object
         Dim sinValue As Object
         Dim pi As Object = 3.14159265
         Dim degToRad As Object = pi / 180
-        ' jzb is read right after kag(), so this call must stay ahead of the corner setup.
-        kag()
+        ' SutiNyurokuEnds is read right after CalcSutiNyurokuEnds(), so this call must stay ahead of the corner setup.
+        CalcSutiNyurokuEnds()
         '始点１
-        jzr(1, 0) = jzb(0)
-        jzr(1, 1) = jzb(3)
+        SutiNyurokuCornerPoints(1, 0) = SutiNyurokuEnds(0)
+        SutiNyurokuCornerPoints(1, 1) = SutiNyurokuEnds(3)
         '始点２
-        jzr(1, 2) = jzb(1)
-        jzr(1, 3) = jzb(3)
+        SutiNyurokuCornerPoints(1, 2) = SutiNyurokuEnds(1)
+        SutiNyurokuCornerPoints(1, 3) = SutiNyurokuEnds(3)
         '終点２
-        jzr(1, 4) = jzb(1)
-        jzr(1, 5) = jzb(2)
+        SutiNyurokuCornerPoints(1, 4) = SutiNyurokuEnds(1)
+        SutiNyurokuCornerPoints(1, 5) = SutiNyurokuEnds(2)
         '終点１
-        jzr(1, 6) = jzb(0)
-        jzr(1, 7) = jzb(2)
+        SutiNyurokuCornerPoints(1, 6) = SutiNyurokuEnds(0)
+        SutiNyurokuCornerPoints(1, 7) = SutiNyurokuEnds(2)
         ' An empty angle box means no rotation, and the box is then filled with ml.kfb.
         If Text回転角度.Text = "" Then
             mh.HooiKaiten = 0
@@ -248,24 +248,24 @@ Partial Public Class zokuseihensyu
         ' at 30 degrees the corner (100, 0) becomes (86.6, 50), since cos 30 = 0.866 and sin 30 =
         ' 0.5.
         For i = 0 To 3
-            jzr(0, i * 2) = jzr(1, i * 2) * cosValue - jzr(1, i * 2 + 1) * sinValue
-            jzr(0, i * 2 + 1) = jzr(1, i * 2) * sinValue + jzr(1, i * 2 + 1) * cosValue
+            SutiNyurokuCornerPoints(0, i * 2) = SutiNyurokuCornerPoints(1, i * 2) * cosValue - SutiNyurokuCornerPoints(1, i * 2 + 1) * sinValue
+            SutiNyurokuCornerPoints(0, i * 2 + 1) = SutiNyurokuCornerPoints(1, i * 2) * sinValue + SutiNyurokuCornerPoints(1, i * 2 + 1) * cosValue
         Next
         mh.SutiNyurokuData(17) = mh.HooiKaiten
-        ' The lengths stored here come from the text boxes, not from jzb.
+        ' The lengths stored here come from the text boxes, not from SutiNyurokuEnds.
         mh.SutiNyurokuData(18) = Val(TextＸ方向長.Text)
         mh.SutiNyurokuData(19) = Val(TextＹ方向長.Text)
         '始点１
-        mh.SutiNyurokuZahyo(0, 0) = jzr(0, 0)
-        mh.SutiNyurokuZahyo(0, 1) = jzr(0, 1)
+        mh.SutiNyurokuZahyo(0, 0) = SutiNyurokuCornerPoints(0, 0)
+        mh.SutiNyurokuZahyo(0, 1) = SutiNyurokuCornerPoints(0, 1)
         '始点２
-        mh.SutiNyurokuZahyo(1, 0) = jzr(0, 2)
-        mh.SutiNyurokuZahyo(1, 1) = jzr(0, 3)
+        mh.SutiNyurokuZahyo(1, 0) = SutiNyurokuCornerPoints(0, 2)
+        mh.SutiNyurokuZahyo(1, 1) = SutiNyurokuCornerPoints(0, 3)
         '終点２
-        mh.SutiNyurokuZahyo(2, 0) = jzr(0, 4)
-        mh.SutiNyurokuZahyo(2, 1) = jzr(0, 5)
+        mh.SutiNyurokuZahyo(2, 0) = SutiNyurokuCornerPoints(0, 4)
+        mh.SutiNyurokuZahyo(2, 1) = SutiNyurokuCornerPoints(0, 5)
         '終点１
-        mh.SutiNyurokuZahyo(3, 0) = jzr(0, 6)
-        mh.SutiNyurokuZahyo(3, 1) = jzr(0, 7)
+        mh.SutiNyurokuZahyo(3, 0) = SutiNyurokuCornerPoints(0, 6)
+        mh.SutiNyurokuZahyo(3, 1) = SutiNyurokuCornerPoints(0, 7)
     End Sub
 End Class

@@ -3,7 +3,7 @@ Partial Public Class zokuseihensyu
 
     ''' <summary>
     ''' Timer handler that re-syncs the dialog with the current selection on every tick.
-    ''' WorkSentakuSyile selects the element kind. jza, or 読込設定1 for mode 11, holds what was last
+    ''' WorkSentakuSyile selects the element kind. LastShownSelection, or 読込設定1 for mode 11, holds what was last
     ''' shown, so the heavy refresh runs only when that changes. At the end it draws the
     ''' reference-point marker unless an earlier branch exits.
     ''' </summary>
@@ -11,7 +11,7 @@ Partial Public Class zokuseihensyu
         Dim WorkFami, WorkFami2 As String
 
         Dim i As Integer
-        ' These locals reset on every tick. i is only used as the kaq-already-called flag in mode
+        ' These locals reset on every tick. i is only used as the FillGoseiZoneFields-already-called flag in mode
         ' 8.
         WorkFami = "" : WorkFami2 = "" : i = 0
         ' With nothing selected every input group is disabled and the handler returns before any
@@ -74,11 +74,11 @@ Partial Public Class zokuseihensyu
             Group基準点.Enabled = True
             Group大きさ.Enabled = True
             Group基準座標.Enabled = True
-            ' jza caches the endpoints last shown. The refresh below resets the increment boxes
+            ' LastShownSelection caches the endpoints last shown. The refresh below resets the increment boxes
             ' and reference radios, so it runs only when the selection moves. Without this check
             ' every tick would overwrite what the user is typing.
-            If jza(0) <> WWxx1 Or jza(1) <> WWxx2 Or jza(2) <> WWyy1 Or jza(3) <> WWyy2 Then
-                jza(0) = WWxx1 : jza(1) = WWxx2 : jza(2) = WWyy1 : jza(3) = WWyy2
+            If LastShownSelection(0) <> WWxx1 Or LastShownSelection(1) <> WWxx2 Or LastShownSelection(2) <> WWyy1 Or LastShownSelection(3) <> WWyy2 Then
+                LastShownSelection(0) = WWxx1 : LastShownSelection(1) = WWxx2 : LastShownSelection(2) = WWyy1 : LastShownSelection(3) = WWyy2
                 Call 基準位置表示()
                 ' Only type 4 shows the multiplier, spec-load, brace and storey-height controls.
                 ' Type 1 hides them.
@@ -174,12 +174,12 @@ Partial Public Class zokuseihensyu
                 ' short of a tenth is bumped up. For dx=3, dy=4 the result is Fix(5.01*10)/10 =
                 ' 5.0. A computed 2.999 gives Fix(30.09)/10 = 3.0 rather than 2.9. For dx=dy=1 it
                 ' gives Fix(14.24)/10 = 1.4.
-                jzl = Fix((Math.Sqrt(Math.Abs(WWxx1 - WWxx2) ^ 2 + Math.Abs(WWyy1 - WWyy2) ^ 2) + 0.01) * 10) / 10
-                jzm = WWxx2 - WWxx1 : jzn = WWyy2 - WWyy1
-                Text斜め軸長.Text = Format(jzl, ml.җ)
+                StoredNanameLength = Fix((Math.Sqrt(Math.Abs(WWxx1 - WWxx2) ^ 2 + Math.Abs(WWyy1 - WWyy2) ^ 2) + 0.01) * 10) / 10
+                StoredXLength = WWxx2 - WWxx1 : StoredYLength = WWyy2 - WWyy1
+                Text斜め軸長.Text = Format(StoredNanameLength, ml.җ)
                 ' The diagonal-length button needs a line that is neither horizontal, vertical nor
                 ' zero length.
-                If jzm = 0 Or jzn = 0 Or jzl = 0 Then Button7.Enabled = False Else Button7.Enabled = True
+                If StoredXLength = 0 Or StoredYLength = 0 Or StoredNanameLength = 0 Then Button7.Enabled = False Else Button7.Enabled = True
                 ' A stored reference point survives only if its button is both enabled and visible
                 ' for this orientation. Otherwise Line1 picks a default. Kijunten 0 always falls
                 ' through to Line1 because the centre button is disabled for lines above. Codes:
@@ -415,8 +415,8 @@ Line3:          If CadData(WWorkLine, 0) = 4 Then
             ' Type 1 records in this mode skip the refresh entirely. The clearing block below
             ' still runs on every tick.
             If CadData(WWorkLine, 0) = 1 Then
-            ElseIf jza(0) <> WWxx1 Or jza(1) <> WWxx2 Or jza(2) <> WWyy1 Or jza(3) <> WWyy2 Then
-                jza(0) = WWxx1 : jza(1) = WWxx2 : jza(2) = WWyy1 : jza(3) = WWyy2
+            ElseIf LastShownSelection(0) <> WWxx1 Or LastShownSelection(1) <> WWxx2 Or LastShownSelection(2) <> WWyy1 Or LastShownSelection(3) <> WWyy2 Then
+                LastShownSelection(0) = WWxx1 : LastShownSelection(1) = WWxx2 : LastShownSelection(2) = WWyy1 : LastShownSelection(3) = WWyy2
                 jzq = False
                 Text斜め軸長.Enabled = False : Label面材.Enabled = False : Button7.Enabled = False
                 Text斜め軸増減.Enabled = False
@@ -491,8 +491,8 @@ Line3:          If CadData(WWorkLine, 0) = 4 Then
                 Radio基準ＲＵ.BackColor = Color.Silver : Radio基準ＲＭ.BackColor = Color.Silver : Radio基準ＲＤ.BackColor = Color.Silver
             End If
         ElseIf WorkSentakuSyile = 6 Then
-            If jza(0) <> WWxx1 Or jza(1) <> WWxx2 Or jza(2) <> WWyy1 Or jza(3) <> WWyy2 Then
-                jza(0) = WWxx1 : jza(1) = WWxx2 : jza(2) = WWyy1 : jza(3) = WWyy2
+            If LastShownSelection(0) <> WWxx1 Or LastShownSelection(1) <> WWxx2 Or LastShownSelection(2) <> WWyy1 Or LastShownSelection(3) <> WWyy2 Then
+                LastShownSelection(0) = WWxx1 : LastShownSelection(1) = WWxx2 : LastShownSelection(2) = WWyy1 : LastShownSelection(3) = WWyy2
                 If KaitenChk = True Then
                     Group基準点.Enabled = False : Group壁倍率.Enabled = False : Check仕様読込.Enabled = False : Group大きさ.Enabled = False : Group基準座標.Enabled = False
                     TextＸ方向長.Text = "" : TextＹ方向長.Text = "" : TextＸ方向増減.Text = "" : TextＹ方向増減.Text = "" : Text斜め軸長.Text = "" : Text斜め軸増減.Text = ""
@@ -523,21 +523,21 @@ Line3:          If CadData(WWorkLine, 0) = 4 Then
             ' MaxKoyaTakasa for the current storey count times 1000.
             If Val(Label物置最大高.Text) <> MaxKoyaTakasa(Kaisu) * 1000 Then Label物置最大高.Text = Format(MaxKoyaTakasa(Kaisu) * 1000, ml.җ)
         ElseIf WorkSentakuSyile = 3 Then
-            ' Point elements have one coordinate, so only jza(0) and jza(2) are compared. For type
+            ' Point elements have one coordinate, so only LastShownSelection(0) and LastShownSelection(2) are compared. For type
             ' 6 the visibility lines run on every tick; for types 400 and 8 they run only on
             ' change.
             If CadData(WWorkLine, 0) = 6 Then
                 Group基準座標.Visible = True : Group接合金物.Visible = False : Group胴差し柱接合.Visible = False
-                If jza(0) <> WWxx1 Or jza(2) <> WWyy1 Then
-                    jza(0) = WWxx1 : jza(2) = WWyy1
+                If LastShownSelection(0) <> WWxx1 Or LastShownSelection(2) <> WWyy1 Then
+                    LastShownSelection(0) = WWxx1 : LastShownSelection(2) = WWyy1
                     TextＸ座標基準.Text = Format(WWxx1, ml.җ) : TextＹ座標基準.Text = Format(WWyy1, ml.җ)
                     TextＸ座標オフセット.Text = ml.җ : TextＹ座標オフセット.Text = ml.җ
                     Group基準座標.Select()
                 End If
 
             ElseIf CadData(WWorkLine, 0) = 400 Then
-                If jza(0) <> WWxx1 Or jza(2) <> WWyy1 Then
-                    jza(0) = WWxx1 : jza(2) = WWyy1
+                If LastShownSelection(0) <> WWxx1 Or LastShownSelection(2) <> WWyy1 Then
+                    LastShownSelection(0) = WWxx1 : LastShownSelection(2) = WWyy1
                     Group基準座標.Visible = False : Group接合金物.Visible = True : Group胴差し柱接合.Visible = False
                     ' The hardware code is matched against the nine entries of KanaITIRAN row 0.
                     ' No match leaves the previous button checked.
@@ -554,8 +554,8 @@ Line3:          If CadData(WWorkLine, 0) = 4 Then
                 End If
 
             ElseIf CadData(WWorkLine, 0) = 8 Then
-                If jza(0) <> WWxx1 Or jza(2) <> WWyy1 Then
-                    jza(0) = WWxx1 : jza(2) = WWyy1
+                If LastShownSelection(0) <> WWxx1 Or LastShownSelection(2) <> WWyy1 Then
+                    LastShownSelection(0) = WWxx1 : LastShownSelection(2) = WWyy1
                     Group基準座標.Visible = False : Group接合金物.Visible = False : Group胴差し柱接合.Visible = True
                     Label出隅１.Text = "" : Label出隅２.Text = ""
                     ' A corner code of 1 shows 管柱. Every other value shows 間柱.
@@ -579,8 +579,8 @@ Line3:          If CadData(WWorkLine, 0) = 4 Then
         ElseIf WorkSentakuSyile = 4 Then
             ' Mode 4 handles only vertical and horizontal lines. For a diagonal all nine reference
             ' buttons stay hidden.
-            If jza(0) <> WWxx1 Or jza(1) <> WWxx2 Or jza(2) <> WWyy1 Or jza(3) <> WWyy2 Then
-                jza(0) = WWxx1 : jza(1) = WWxx2 : jza(2) = WWyy1 : jza(3) = WWyy2
+            If LastShownSelection(0) <> WWxx1 Or LastShownSelection(1) <> WWxx2 Or LastShownSelection(2) <> WWyy1 Or LastShownSelection(3) <> WWyy2 Then
+                LastShownSelection(0) = WWxx1 : LastShownSelection(1) = WWxx2 : LastShownSelection(2) = WWyy1 : LastShownSelection(3) = WWyy2
                 Call 基準位置表示()
                 Radio基準ＬＵ.Visible = False : Radio基準ＬＭ.Visible = False : Radio基準ＬＤ.Visible = False
                 Radio基準ＣＵ.Visible = False : Radio基準ＣＭ.Visible = False : Radio基準ＣＤ.Visible = False
@@ -630,17 +630,17 @@ Line7:          If Kijunten = 8 Then Radio基準ＬＵ.Checked = True
 Line8:          Button終了.Focus()
             End If
         ElseIf WorkSentakuSyile = 8 Then    '床区画作成
-            ' In this mode jza(0) caches the record index, not a coordinate. The composite-zone
+            ' In this mode LastShownSelection(0) caches the record index, not a coordinate. The composite-zone
             ' boxes are cleared first so a record without composite data does not show the
             ' previous record's values.
-            If jza(0) <> WWorkLine Then
+            If LastShownSelection(0) <> WWorkLine Then
                 Text合成ゾーン１種類.Text = "" : Text合成ゾーン１床倍.Text = "" : Text合成ゾーン１距離.Text = "" : Text合成ゾーン１床量.Text = ""
                 Text合成ゾーン２種類.Text = "" : Text合成ゾーン２床倍.Text = "" : Text合成ゾーン２距離.Text = "" : Text合成ゾーン２床量.Text = ""
                 Text合成ゾーン３種類.Text = "" : Text合成ゾーン３床倍.Text = "" : Text合成ゾーン３距離.Text = "" : Text合成ゾーン３床量.Text = ""
                 Text合成ゾーン４種類.Text = "" : Text合成ゾーン４床倍.Text = "" : Text合成ゾーン４距離.Text = "" : Text合成ゾーン４床量.Text = ""
                 Text合成ゾーン１３種類.Text = "" : Text合成ゾーン１３床倍.Text = "" : Text合成ゾーン１３距離.Text = "" : Text合成ゾーン２４種類.Text = ""
                 Text合成ゾーン２４床倍.Text = "" : Text合成ゾーン２４距離.Text = ""
-                jza(0) = WWorkLine
+                LastShownSelection(0) = WWorkLine
                 Text区画名称.Text = CadData(WWorkLine, 5)
                 ' Column 11 as "a, b" puts a into 最短距離２ and b into 最短距離１. A single value goes to
                 ' 最短距離２. Zero is shown blank.
@@ -810,46 +810,46 @@ Line8:          Button終了.Focus()
                     Label72.Enabled = True
                 End If
                 Text区画面積.Text = Format(Val(CadData(WWorkLine, 10)), ml.kfa)
-                Call kao()
+                Call FindKukakuSenBounds()
                 ' Column 6 selects the direction. Each side sums two spans unless the second pair
-                ' coincides, and the larger side is shown. For example, jzg 0,3640,0,2730 with
+                ' coincides, and the larger side is shown. For example, KukakuSenX 0,3640,0,2730 with
                 ' (4,5) equal and (6,7) 100 apart gives 3640 against 2830, so 3640 is shown.
                 If CadData(WWorkLine, 6) = 1 Then
-                    Label区画線間距離.Text = Math.Abs(jzh(0) - jzh(1))
-                    If jzg(4) = jzg(5) Then
-                        jzi(0) = Math.Abs(jzg(0) - jzg(1))
+                    Label区画線間距離.Text = Math.Abs(KukakuSenY(0) - KukakuSenY(1))
+                    If KukakuSenX(4) = KukakuSenX(5) Then
+                        KukakuSpanX(0) = Math.Abs(KukakuSenX(0) - KukakuSenX(1))
                     Else
-                        jzi(0) = Math.Abs(jzg(0) - jzg(1)) + Math.Abs(jzg(4) - jzg(5))
+                        KukakuSpanX(0) = Math.Abs(KukakuSenX(0) - KukakuSenX(1)) + Math.Abs(KukakuSenX(4) - KukakuSenX(5))
                     End If
-                    If jzg(6) = jzg(7) Then
-                        jzi(1) = Math.Abs(jzg(2) - jzg(3))
+                    If KukakuSenX(6) = KukakuSenX(7) Then
+                        KukakuSpanX(1) = Math.Abs(KukakuSenX(2) - KukakuSenX(3))
                     Else
-                        jzi(1) = Math.Abs(jzg(2) - jzg(3)) + Math.Abs(jzg(6) - jzg(7))
+                        KukakuSpanX(1) = Math.Abs(KukakuSenX(2) - KukakuSenX(3)) + Math.Abs(KukakuSenX(6) - KukakuSenX(7))
                     End If
-                    If jzi(0) < jzi(1) Then
-                        Label最短距離.Text = jzi(1)
+                    If KukakuSpanX(0) < KukakuSpanX(1) Then
+                        Label最短距離.Text = KukakuSpanX(1)
                     Else
-                        Label最短距離.Text = jzi(0)
+                        Label最短距離.Text = KukakuSpanX(0)
                     End If
                     Radio壁線方向基点1.Text = ml.kjd
                     Radio壁線方向基点2.Text = ml.kje
                     Text壁線方向距離変更.Text = Label最短距離.Text
                 ElseIf CadData(WWorkLine, 6) = 2 Then
-                    Label区画線間距離.Text = Math.Abs(jzg(0) - jzg(1))
-                    If jzh(4) = jzh(5) Then
-                        jzj(0) = Math.Abs(jzh(0) - jzh(1))
+                    Label区画線間距離.Text = Math.Abs(KukakuSenX(0) - KukakuSenX(1))
+                    If KukakuSenY(4) = KukakuSenY(5) Then
+                        KukakuSpanY(0) = Math.Abs(KukakuSenY(0) - KukakuSenY(1))
                     Else
-                        jzj(0) = Math.Abs(jzh(0) - jzh(1)) + Math.Abs(jzh(4) - jzh(5))
+                        KukakuSpanY(0) = Math.Abs(KukakuSenY(0) - KukakuSenY(1)) + Math.Abs(KukakuSenY(4) - KukakuSenY(5))
                     End If
-                    If jzh(6) = jzh(7) Then
-                        jzj(1) = Math.Abs(jzh(2) - jzh(3))
+                    If KukakuSenY(6) = KukakuSenY(7) Then
+                        KukakuSpanY(1) = Math.Abs(KukakuSenY(2) - KukakuSenY(3))
                     Else
-                        jzj(1) = Math.Abs(jzh(2) - jzh(3)) + Math.Abs(jzh(6) - jzh(7))
+                        KukakuSpanY(1) = Math.Abs(KukakuSenY(2) - KukakuSenY(3)) + Math.Abs(KukakuSenY(6) - KukakuSenY(7))
                     End If
-                    If jzj(0) < jzj(1) Then
-                        Label最短距離.Text = jzj(1)
+                    If KukakuSpanY(0) < KukakuSpanY(1) Then
+                        Label最短距離.Text = KukakuSpanY(1)
                     Else
-                        Label最短距離.Text = jzj(0)
+                        Label最短距離.Text = KukakuSpanY(0)
                     End If
                     Radio壁線方向基点1.Text = ml.kjf
                     Radio壁線方向基点2.Text = ml.kjg
@@ -864,15 +864,15 @@ Line8:          Button終了.Focus()
                 WorkFami = CadData(WWorkLine, 12)
 
                 If WorkFami = ml.kfb Or WorkFami = "" Then
-                    Call kau()
+                    Call CheckGoseiZone3()
                 ElseIf Button呼出2.Text = ml.ґ Then
                     i = 1
-                    Call kaq()
+                    Call FillGoseiZoneFields()
                 End If
-                ' i records that kaq already ran through the 呼出2 branch, so it is not called a
+                ' i records that FillGoseiZoneFields already ran through the 呼出2 branch, so it is not called a
                 ' second time here.
-                If i = 0 And Button呼出.Text = ml.ү Then Call kaq()
-                If Button呼出2.Text = ml.ң Then Call kar()
+                If i = 0 And Button呼出.Text = ml.ү Then Call FillGoseiZoneFields()
+                If Button呼出2.Text = ml.ң Then Call FindKukakuSenRange()
 
                 ' The secondary attribute form is closed whenever a new floor zone is loaded.
                 If ZokuseiHensyu1FormChk = True Then
@@ -885,8 +885,8 @@ Line8:          Button終了.Focus()
         ElseIf WorkSentakuSyile = 9 Then
             ' Mode 9 follows the same orientation, length and reference-point rules as the wall
             ' branch.
-            If jza(0) <> WWxx1 Or jza(1) <> WWxx2 Or jza(2) <> WWyy1 Or jza(3) <> WWyy2 Then
-                jza(0) = WWxx1 : jza(1) = WWxx2 : jza(2) = WWyy1 : jza(3) = WWyy2
+            If LastShownSelection(0) <> WWxx1 Or LastShownSelection(1) <> WWxx2 Or LastShownSelection(2) <> WWyy1 Or LastShownSelection(3) <> WWyy2 Then
+                LastShownSelection(0) = WWxx1 : LastShownSelection(1) = WWxx2 : LastShownSelection(2) = WWyy1 : LastShownSelection(3) = WWyy2
                 Call 基準位置表示()
                 Radio基準ＬＵ.Visible = False : Radio基準ＬＭ.Visible = False : Radio基準ＬＤ.Visible = False
                 Radio基準ＣＵ.Visible = False : Radio基準ＣＭ.Visible = False : Radio基準ＣＤ.Visible = False
@@ -922,10 +922,10 @@ Line8:          Button終了.Focus()
                     TextＸ方向増減.Enabled = True : TextＸ方向増減.Text = ml.җ : TextＹ方向増減.Enabled = True : TextＹ方向増減.Text = ml.җ : Text斜め軸増減.Enabled = True : Text斜め軸増減.Text = ml.җ
                     Button1.Enabled = True : Button2.Enabled = True : Button3.Enabled = True : Button4.Enabled = True : Button5.Enabled = True : Button6.Enabled = True
                 End If
-                jzl = Fix((Math.Sqrt(Math.Abs(WWxx1 - WWxx2) ^ 2 + Math.Abs(WWyy1 - WWyy2) ^ 2) + 0.01) * 10) / 10
-                jzm = WWxx2 - WWxx1 : jzn = WWyy2 - WWyy1
-                Text斜め軸長.Text = Format(jzl, ml.җ)
-                If jzm = 0 Or jzn = 0 Or jzl = 0 Then Button7.Enabled = False Else Button7.Enabled = True
+                StoredNanameLength = Fix((Math.Sqrt(Math.Abs(WWxx1 - WWxx2) ^ 2 + Math.Abs(WWyy1 - WWyy2) ^ 2) + 0.01) * 10) / 10
+                StoredXLength = WWxx2 - WWxx1 : StoredYLength = WWyy2 - WWyy1
+                Text斜め軸長.Text = Format(StoredNanameLength, ml.җ)
+                If StoredXLength = 0 Or StoredYLength = 0 Or StoredNanameLength = 0 Then Button7.Enabled = False Else Button7.Enabled = True
                 If Kijunten <> 0 Then
                     If Kijunten = 8 And Radio基準ＬＵ.Enabled = False Then GoTo Line9
                     If Kijunten = 3 And Radio基準ＬＭ.Enabled = False Then GoTo Line9
@@ -1006,7 +1006,7 @@ Line11:         If CadData(WWorkLine, 10) - 1 = 0 Then RadioButton準壁1.Checke
                 Button終了.Focus()
             End If
         ElseIf WorkSentakuSyile = 11 Then
-            ' Mode 11 caches the record index in 読込設定1 rather than jza.
+            ' Mode 11 caches the record index in 読込設定1 rather than LastShownSelection.
             If 読込設定1 <> WWorkLine Then
                 If CadData(WWorkLine, 0) = 12 Then   '火打
                     Group火打梁.Enabled = True : GroupBox25.Enabled = True : Radio火打金１.Enabled = True : Radio火打金２.Enabled = True : Radio火打金３.Enabled = True
@@ -1128,8 +1128,8 @@ Line11:         If CadData(WWorkLine, 10) - 1 = 0 Then RadioButton準壁1.Checke
             Exit Sub
 
         ElseIf WorkSentakuSyile = 12 Then
-            If jza(0) <> WWxx1 Or jza(1) <> WWxx2 Or jza(2) <> WWyy1 Or jza(3) <> WWyy2 Then
-                jza(0) = WWxx1 : jza(1) = WWxx2 : jza(2) = WWyy1 : jza(3) = WWyy2
+            If LastShownSelection(0) <> WWxx1 Or LastShownSelection(1) <> WWxx2 Or LastShownSelection(2) <> WWyy1 Or LastShownSelection(3) <> WWyy2 Then
+                LastShownSelection(0) = WWxx1 : LastShownSelection(1) = WWxx2 : LastShownSelection(2) = WWyy1 : LastShownSelection(3) = WWyy2
                 Call 基準位置表示()
                 Radio基準ＬＵ.Visible = False : Radio基準ＬＭ.Visible = False : Radio基準ＬＤ.Visible = False
                 Radio基準ＣＵ.Visible = False : Radio基準ＣＭ.Visible = False : Radio基準ＣＤ.Visible = False
@@ -1167,10 +1167,10 @@ Line11:         If CadData(WWorkLine, 10) - 1 = 0 Then RadioButton準壁1.Checke
                     Button1.Enabled = True : Button2.Enabled = True : Button3.Enabled = True : Button4.Enabled = True : Button5.Enabled = True : Button6.Enabled = True
                     Label2.Enabled = True : Label3.Enabled = True : Label6.Enabled = True
                 End If
-                jzl = Fix((Math.Sqrt(Math.Abs(WWxx1 - WWxx2) ^ 2 + Math.Abs(WWyy1 - WWyy2) ^ 2) + 0.01) * 10) / 10
-                jzm = WWxx2 - WWxx1 : jzn = WWyy2 - WWyy1
-                Text斜め軸長.Text = Format(jzl, ml.җ)
-                If jzm = 0 Or jzn = 0 Or jzl = 0 Then Button7.Enabled = False : Label4.Enabled = False Else Button7.Enabled = True : Label4.Enabled = True
+                StoredNanameLength = Fix((Math.Sqrt(Math.Abs(WWxx1 - WWxx2) ^ 2 + Math.Abs(WWyy1 - WWyy2) ^ 2) + 0.01) * 10) / 10
+                StoredXLength = WWxx2 - WWxx1 : StoredYLength = WWyy2 - WWyy1
+                Text斜め軸長.Text = Format(StoredNanameLength, ml.җ)
+                If StoredXLength = 0 Or StoredYLength = 0 Or StoredNanameLength = 0 Then Button7.Enabled = False : Label4.Enabled = False Else Button7.Enabled = True : Label4.Enabled = True
                 If Kijunten <> 0 Then
                     If Kijunten = 8 And Radio基準ＬＵ.Enabled = False Then GoTo Line12
                     If Kijunten = 3 And Radio基準ＬＭ.Enabled = False Then GoTo Line12
@@ -1237,9 +1237,9 @@ Line14:         Button終了.Focus()
             End If
 
         ElseIf WorkSentakuSyile = 13 Then
-            ' jza(4) adds the KabetyoData value, so a change there alone also triggers a refresh.
-            If jza(0) <> WWxx1 Or jza(1) <> WWxx2 Or jza(2) <> WWyy1 Or jza(3) <> WWyy2 Or jza(4) <> KabetyoData(WWorkLine, 6) Then
-                jza(0) = WWxx1 : jza(1) = WWxx2 : jza(2) = WWyy1 : jza(3) = WWyy2 : jza(4) = KabetyoData(WWorkLine, 6)
+            ' LastShownSelection(4) adds the KabetyoData value, so a change there alone also triggers a refresh.
+            If LastShownSelection(0) <> WWxx1 Or LastShownSelection(1) <> WWxx2 Or LastShownSelection(2) <> WWyy1 Or LastShownSelection(3) <> WWyy2 Or LastShownSelection(4) <> KabetyoData(WWorkLine, 6) Then
+                LastShownSelection(0) = WWxx1 : LastShownSelection(1) = WWxx2 : LastShownSelection(2) = WWyy1 : LastShownSelection(3) = WWyy2 : LastShownSelection(4) = KabetyoData(WWorkLine, 6)
                 Call 壁長さ属性編集()
             End If
         ElseIf WorkSentakuSyile = 20 Then
@@ -1250,8 +1250,8 @@ Line14:         Button終了.Focus()
             Group基準座標.Enabled = True
             Group筋かい方向.Enabled = True
             Group壁仕様.Visible = False
-            If jza(0) <> WWxx1 Or jza(1) <> WWxx2 Or jza(2) <> WWyy1 Or jza(3) <> WWyy2 Then
-                jza(0) = WWxx1 : jza(1) = WWxx2 : jza(2) = WWyy1 : jza(3) = WWyy2
+            If LastShownSelection(0) <> WWxx1 Or LastShownSelection(1) <> WWxx2 Or LastShownSelection(2) <> WWyy1 Or LastShownSelection(3) <> WWyy2 Then
+                LastShownSelection(0) = WWxx1 : LastShownSelection(1) = WWxx2 : LastShownSelection(2) = WWyy1 : LastShownSelection(3) = WWyy2
                 Call 基準位置表示()
 
                 ' Column 7 value 1 selects 分割. Column 7 and column 8 both equal to 2 select 小梁.
@@ -1300,10 +1300,10 @@ Line14:         Button終了.Focus()
                     Button1.Enabled = True : Button2.Enabled = True : Button3.Enabled = True : Button4.Enabled = True : Button5.Enabled = True : Button6.Enabled = True
                     Label2.Enabled = True : Label3.Enabled = True : Label6.Enabled = True
                 End If
-                jzl = Fix((Math.Sqrt(Math.Abs(WWxx1 - WWxx2) ^ 2 + Math.Abs(WWyy1 - WWyy2) ^ 2) + 0.01) * 10) / 10
-                jzm = WWxx2 - WWxx1 : jzn = WWyy2 - WWyy1
-                Text斜め軸長.Text = Format(jzl, ml.җ)
-                If jzm = 0 Or jzn = 0 Or jzl = 0 Then Button7.Enabled = False Else Button7.Enabled = True
+                StoredNanameLength = Fix((Math.Sqrt(Math.Abs(WWxx1 - WWxx2) ^ 2 + Math.Abs(WWyy1 - WWyy2) ^ 2) + 0.01) * 10) / 10
+                StoredXLength = WWxx2 - WWxx1 : StoredYLength = WWyy2 - WWyy1
+                Text斜め軸長.Text = Format(StoredNanameLength, ml.җ)
+                If StoredXLength = 0 Or StoredYLength = 0 Or StoredNanameLength = 0 Then Button7.Enabled = False Else Button7.Enabled = True
                 If Kijunten <> 0 Then
                     If Kijunten = 8 And Radio基準ＬＵ.Enabled = False Then GoTo Line15
                     If Kijunten = 3 And Radio基準ＬＭ.Enabled = False Then GoTo Line15

@@ -5,149 +5,149 @@ Partial Public Class zokuseihensyu
     ''' Recomputes the segment ends on every key press in the field. Val reads empty or non-numeric
     ''' text as 0, so a blank offset or adjustment adds nothing.
     ''' </summary>
-    Private Sub kag()
+    Private Sub CalcSutiNyurokuEnds()
         ' Only the other branch clears the offset and adjustment fields afterwards; here they keep
         ' their values for the next press.
         If mh.WWorkLine <> 0 Then
             Select Case mh.Kijunten
                 Case 0
                     ' With the anchor centred, the X ends swap when WWyy1 is not below WWyy2, so
-                    ' jzb(0) holds the larger X in that case. The Y ends never swap.
+                    ' SutiNyurokuEnds(0) holds the larger X in that case. The Y ends never swap.
                     If mh.WWyy1 < mh.WWyy2 Then
                         ' The effective length is length plus adjustment, centred on base plus
                         ' offset. For example, base 100, offset 10, length 40 and adjustment 0
                         ' give 90 and 130.
-                        jzb(0) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) - (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text)) / 2
-                        jzb(1) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) + (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text)) / 2
-                        jzb(2) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) - (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text)) / 2
-                        jzb(3) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) + (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text)) / 2
+                        SutiNyurokuEnds(0) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) - (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text)) / 2
+                        SutiNyurokuEnds(1) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) + (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text)) / 2
+                        SutiNyurokuEnds(2) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) - (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text)) / 2
+                        SutiNyurokuEnds(3) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) + (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text)) / 2
                     Else
-                        jzb(0) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) + (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text)) / 2
-                        jzb(1) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) - (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text)) / 2
-                        jzb(2) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) - (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text)) / 2
-                        jzb(3) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) + (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text)) / 2
+                        SutiNyurokuEnds(0) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) + (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text)) / 2
+                        SutiNyurokuEnds(1) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) - (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text)) / 2
+                        SutiNyurokuEnds(2) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) - (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text)) / 2
+                        SutiNyurokuEnds(3) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) + (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text)) / 2
                     End If
                 ' Cases 1 to 8 pin one end of an axis to base plus offset and extend the full
                 ' effective length, or half of it each way, from there.
                 Case 1
-                    jzb(0) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) - (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text)) / 2
-                    jzb(1) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) + (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text)) / 2
-                    jzb(2) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) - (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text))
-                    jzb(3) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text)
+                    SutiNyurokuEnds(0) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) - (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text)) / 2
+                    SutiNyurokuEnds(1) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) + (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text)) / 2
+                    SutiNyurokuEnds(2) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) - (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text))
+                    SutiNyurokuEnds(3) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text)
                 Case 2
-                    jzb(0) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) - (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text)) / 2
-                    jzb(1) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) + (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text)) / 2
-                    jzb(2) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text)
-                    jzb(3) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) + (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text))
+                    SutiNyurokuEnds(0) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) - (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text)) / 2
+                    SutiNyurokuEnds(1) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) + (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text)) / 2
+                    SutiNyurokuEnds(2) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text)
+                    SutiNyurokuEnds(3) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) + (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text))
                 Case 3
-                    jzb(0) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text)
-                    jzb(1) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) + (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text))
-                    jzb(2) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) - (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text)) / 2
-                    jzb(3) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) + (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text)) / 2
+                    SutiNyurokuEnds(0) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text)
+                    SutiNyurokuEnds(1) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) + (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text))
+                    SutiNyurokuEnds(2) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) - (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text)) / 2
+                    SutiNyurokuEnds(3) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) + (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text)) / 2
                 Case 4
-                    jzb(0) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) - (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text))
-                    jzb(1) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text)
-                    jzb(2) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) - (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text)) / 2
-                    jzb(3) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) + (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text)) / 2
+                    SutiNyurokuEnds(0) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) - (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text))
+                    SutiNyurokuEnds(1) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text)
+                    SutiNyurokuEnds(2) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) - (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text)) / 2
+                    SutiNyurokuEnds(3) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) + (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text)) / 2
                 Case 5
-                    jzb(0) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) - (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text))
-                    jzb(1) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text)
-                    jzb(2) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) - (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text))
-                    jzb(3) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text)
-                ' In this branch, case 6 puts the extended Y end in jzb(2) and the anchor in
-                ' jzb(3). The branch below does the reverse, so the two selects are not
+                    SutiNyurokuEnds(0) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) - (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text))
+                    SutiNyurokuEnds(1) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text)
+                    SutiNyurokuEnds(2) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) - (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text))
+                    SutiNyurokuEnds(3) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text)
+                ' In this branch, case 6 puts the extended Y end in SutiNyurokuEnds(2) and the anchor in
+                ' SutiNyurokuEnds(3). The branch below does the reverse, so the two selects are not
                 ' interchangeable.
                 Case 6
-                    jzb(0) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) - (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text))
-                    jzb(1) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text)
-                    jzb(2) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) + (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text))
-                    jzb(3) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text)
+                    SutiNyurokuEnds(0) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) - (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text))
+                    SutiNyurokuEnds(1) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text)
+                    SutiNyurokuEnds(2) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) + (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text))
+                    SutiNyurokuEnds(3) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text)
                 Case 7
-                    jzb(0) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text)
-                    jzb(1) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) + (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text))
-                    jzb(2) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text)
-                    jzb(3) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) + (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text))
-                ' Here jzb(3) gets base minus length. In the lower select, case 8 puts that value
-                ' in jzb(2) instead.
+                    SutiNyurokuEnds(0) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text)
+                    SutiNyurokuEnds(1) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) + (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text))
+                    SutiNyurokuEnds(2) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text)
+                    SutiNyurokuEnds(3) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) + (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text))
+                ' Here SutiNyurokuEnds(3) gets base minus length. In the lower select, case 8 puts that value
+                ' in SutiNyurokuEnds(2) instead.
                 Case 8
-                    jzb(0) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text)
-                    jzb(1) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) + (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text))
-                    jzb(2) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text)
-                    jzb(3) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) - (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text))
+                    SutiNyurokuEnds(0) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text)
+                    SutiNyurokuEnds(1) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) + (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text))
+                    SutiNyurokuEnds(2) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text)
+                    SutiNyurokuEnds(3) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) - (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text))
             End Select
         Else
             ' For these selection codes, offsets are ignored and one axis collapses to the base
-            ' value. Anchors other than 1 to 4 leave jzb unchanged.
+            ' value. Anchors other than 1 to 4 leave SutiNyurokuEnds unchanged.
             If mh.WorkSentakuSyile = 1 Or mh.WorkSentakuSyile = 9 Then
                 Select Case mh.Kijunten
                     Case 1
-                        jzb(0) = Val(TextＸ座標基準.Text)
-                        jzb(1) = Val(TextＸ座標基準.Text)
-                        jzb(2) = Val(TextＹ座標基準.Text) - Val(TextＹ方向長.Text) - Val(TextＹ方向増減.Text)
-                        jzb(3) = Val(TextＹ座標基準.Text)
+                        SutiNyurokuEnds(0) = Val(TextＸ座標基準.Text)
+                        SutiNyurokuEnds(1) = Val(TextＸ座標基準.Text)
+                        SutiNyurokuEnds(2) = Val(TextＹ座標基準.Text) - Val(TextＹ方向長.Text) - Val(TextＹ方向増減.Text)
+                        SutiNyurokuEnds(3) = Val(TextＹ座標基準.Text)
                     Case 2
-                        jzb(0) = Val(TextＸ座標基準.Text)
-                        jzb(1) = Val(TextＸ座標基準.Text)
-                        jzb(2) = Val(TextＹ座標基準.Text)
-                        jzb(3) = Val(TextＹ座標基準.Text) + Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text)
+                        SutiNyurokuEnds(0) = Val(TextＸ座標基準.Text)
+                        SutiNyurokuEnds(1) = Val(TextＸ座標基準.Text)
+                        SutiNyurokuEnds(2) = Val(TextＹ座標基準.Text)
+                        SutiNyurokuEnds(3) = Val(TextＹ座標基準.Text) + Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text)
                     Case 3
-                        jzb(0) = Val(TextＸ座標基準.Text)
-                        jzb(1) = Val(TextＸ座標基準.Text) + Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text)
-                        jzb(2) = Val(TextＹ座標基準.Text)
-                        jzb(3) = Val(TextＹ座標基準.Text)
+                        SutiNyurokuEnds(0) = Val(TextＸ座標基準.Text)
+                        SutiNyurokuEnds(1) = Val(TextＸ座標基準.Text) + Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text)
+                        SutiNyurokuEnds(2) = Val(TextＹ座標基準.Text)
+                        SutiNyurokuEnds(3) = Val(TextＹ座標基準.Text)
                     Case 4
-                        jzb(0) = Val(TextＸ座標基準.Text) - Val(TextＸ方向長.Text) - Val(TextＸ方向増減.Text)
-                        jzb(1) = Val(TextＸ座標基準.Text)
-                        jzb(2) = Val(TextＹ座標基準.Text)
-                        jzb(3) = Val(TextＹ座標基準.Text)
+                        SutiNyurokuEnds(0) = Val(TextＸ座標基準.Text) - Val(TextＸ方向長.Text) - Val(TextＸ方向増減.Text)
+                        SutiNyurokuEnds(1) = Val(TextＸ座標基準.Text)
+                        SutiNyurokuEnds(2) = Val(TextＹ座標基準.Text)
+                        SutiNyurokuEnds(3) = Val(TextＹ座標基準.Text)
                 End Select
             Else
                 Select Case mh.Kijunten
                     Case 0
-                        jzb(0) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) - (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text)) / 2
-                        jzb(1) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) + (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text)) / 2
-                        jzb(2) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) - (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text)) / 2
-                        jzb(3) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) + (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text)) / 2
+                        SutiNyurokuEnds(0) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) - (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text)) / 2
+                        SutiNyurokuEnds(1) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) + (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text)) / 2
+                        SutiNyurokuEnds(2) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) - (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text)) / 2
+                        SutiNyurokuEnds(3) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) + (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text)) / 2
                     Case 1
-                        jzb(0) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) - (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text)) / 2
-                        jzb(1) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) + (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text)) / 2
-                        jzb(2) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) - (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text))
-                        jzb(3) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text)
+                        SutiNyurokuEnds(0) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) - (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text)) / 2
+                        SutiNyurokuEnds(1) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) + (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text)) / 2
+                        SutiNyurokuEnds(2) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) - (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text))
+                        SutiNyurokuEnds(3) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text)
                     Case 2
-                        jzb(0) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) - (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text)) / 2
-                        jzb(1) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) + (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text)) / 2
-                        jzb(2) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text)
-                        jzb(3) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) + Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text)
+                        SutiNyurokuEnds(0) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) - (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text)) / 2
+                        SutiNyurokuEnds(1) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) + (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text)) / 2
+                        SutiNyurokuEnds(2) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text)
+                        SutiNyurokuEnds(3) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) + Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text)
                     Case 3
-                        jzb(0) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text)
-                        jzb(1) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) + Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text)
-                        jzb(2) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) - (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text)) / 2
-                        jzb(3) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) + (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text)) / 2
+                        SutiNyurokuEnds(0) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text)
+                        SutiNyurokuEnds(1) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) + Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text)
+                        SutiNyurokuEnds(2) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) - (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text)) / 2
+                        SutiNyurokuEnds(3) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) + (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text)) / 2
                     Case 4
-                        jzb(0) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) - (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text))
-                        jzb(1) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text)
-                        jzb(2) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) - (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text)) / 2
-                        jzb(3) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) + (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text)) / 2
+                        SutiNyurokuEnds(0) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) - (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text))
+                        SutiNyurokuEnds(1) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text)
+                        SutiNyurokuEnds(2) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) - (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text)) / 2
+                        SutiNyurokuEnds(3) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) + (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text)) / 2
                     Case 5
-                        jzb(0) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) - (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text))
-                        jzb(1) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text)
-                        jzb(2) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) - (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text))
-                        jzb(3) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text)
+                        SutiNyurokuEnds(0) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) - (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text))
+                        SutiNyurokuEnds(1) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text)
+                        SutiNyurokuEnds(2) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) - (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text))
+                        SutiNyurokuEnds(3) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text)
                     Case 6
-                        jzb(0) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) - (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text))
-                        jzb(1) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text)
-                        jzb(2) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text)
-                        jzb(3) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) + (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text))
+                        SutiNyurokuEnds(0) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) - (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text))
+                        SutiNyurokuEnds(1) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text)
+                        SutiNyurokuEnds(2) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text)
+                        SutiNyurokuEnds(3) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) + (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text))
                     Case 7
-                        jzb(0) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text)
-                        jzb(1) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) + (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text))
-                        jzb(2) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text)
-                        jzb(3) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) + (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text))
+                        SutiNyurokuEnds(0) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text)
+                        SutiNyurokuEnds(1) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) + (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text))
+                        SutiNyurokuEnds(2) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text)
+                        SutiNyurokuEnds(3) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) + (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text))
                     Case 8
-                        jzb(0) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text)
-                        jzb(1) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) + (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text))
-                        jzb(2) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) - (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text))
-                        jzb(3) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text)
+                        SutiNyurokuEnds(0) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text)
+                        SutiNyurokuEnds(1) = Val(TextＸ座標基準.Text) + Val(TextＸ座標オフセット.Text) + (Val(TextＸ方向長.Text) + Val(TextＸ方向増減.Text))
+                        SutiNyurokuEnds(2) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text) - (Val(TextＹ方向長.Text) + Val(TextＹ方向増減.Text))
+                        SutiNyurokuEnds(3) = Val(TextＹ座標基準.Text) + Val(TextＹ座標オフセット.Text)
                 End Select
             End If
 
@@ -165,7 +165,7 @@ Partial Public Class zokuseihensyu
     ''' Turns elements stored with code 5 in column 7 back into their normal code, decided by the
     ''' type in column 0.
     ''' </summary>
-    Private Sub kah()
+    Private Sub ClearKabeHighlight()
         ' For selection 13, only column 9 of the wall rows is reset. These rows are indexed from
         ' 0, while CadData rows below run from 1 to LineCount.
         If mh.WorkSentakuSyile = 13 Then
@@ -196,7 +196,7 @@ Partial Public Class zokuseihensyu
     ''' Runs on each key press in the field. Rows already converted no longer carry code 5, so
     ''' repeated presses change nothing further.
     ''' </summary>
-    Private Sub kai()
+    Private Sub ClearJunTairyokuKabeHighlight()
         For ntCdCnt = 1 To mh.LineCount
             If mh.CadData(ntCdCnt, 7) = 5 And mh.CadData(ntCdCnt, 0) = 41 Then '回転
                 ' The code is derived from column 10. For example, column 10 = 2 gives 37.

@@ -2,7 +2,7 @@ Partial Public Class zokuseihensyu
     Inherits System.Windows.Forms.Form
 
     '表示壁倍率クリック時作動
-    Private Sub B7(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub RadioButton壁05_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
                  Handles RadioButton壁05.CheckedChanged, RadioButton壁10.CheckedChanged, RadioButton壁15.CheckedChanged, RadioButton壁20.CheckedChanged, RadioButton壁25.CheckedChanged, RadioButton壁30.CheckedChanged, RadioButton壁35.CheckedChanged, RadioButton壁40.CheckedChanged, RadioButton壁45.CheckedChanged, RadioButton壁50.CheckedChanged, RadioButton特殊壁.CheckedChanged, RadioButton特殊A.CheckedChanged, RadioButton特殊B.CheckedChanged, RadioButton特殊C.CheckedChanged, RadioButton特殊D.CheckedChanged, RadioButton特殊E.CheckedChanged, RadioButton特殊F.CheckedChanged, RadioButton特殊G.CheckedChanged, RadioButton特殊H.CheckedChanged, RadioButton特殊I.CheckedChanged, RadioButton特殊J.CheckedChanged, RadioButton特殊K.CheckedChanged, RadioButton特殊L.CheckedChanged, RadioButton特殊M.CheckedChanged, RadioButton特殊N.CheckedChanged, RadioButton特殊O.CheckedChanged, RadioButton特殊P.CheckedChanged, RadioButton特殊Q.CheckedChanged, RadioButton特殊R.CheckedChanged, RadioButton特殊S.CheckedChanged, RadioButton特殊T.CheckedChanged
 
         ' Every rating and special button is reset to Standard on each call, so the Popup style

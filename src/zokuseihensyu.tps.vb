@@ -5,7 +5,7 @@ Partial Class zokuseihensyu
     'Windows フォーム デザイナーを使用して変更できます。  
     'コード エディターを使って変更しないでください。
     <System.Diagnostics.DebuggerStepThrough()> _
-    Private Sub tps()
+    Private Sub InitializeComponent()
         Me.jlh = New System.ComponentModel.Container()
         Me.Group壁倍率 = New System.Windows.Forms.GroupBox()
         Me.Label1 = New System.Windows.Forms.Label()

@@ -6,7 +6,7 @@ Public Class zokuseihensyu1
     Private MustSelectAll As Boolean = False
     '------------------------------------------------------------------------------------------------------------------
 
-    Private Sub アセンブリ選択ダイアログ_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
+    Private Sub zokuseihensyu1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
         ' Enter is swallowed and turned into Tab. Keys typed in child boxes reach this handler
         ' only when KeyPreview is on, which Load sets in modes 3 to 5.
         If e.KeyChar = Chr(13) Then
@@ -16,7 +16,7 @@ Public Class zokuseihensyu1
 
     End Sub
 
-    Private Sub アセンブリ選択ダイアログ_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub zokuseihensyu1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Me.TopMost = True
 
@@ -282,7 +282,7 @@ Public Class zokuseihensyu1
 
     End Sub
 
-    Private Sub アセンブリ選択ダイアログ_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub zokuseihensyu1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Dim tyuushutu_bangou2 As String = ""
         ' Modes 3, 4 and 5 return focus to their parent form instead of re-enabling maincad. Timer2
         ' stays disabled for them.
@@ -798,7 +798,7 @@ Public Class zokuseihensyu1
     '火打計算機のテキストボックスはすべて0〜9の半角数字
     '-----------------------------------------------------------------------------------------------
 
-    Private Sub 杭図番号_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text火打計算1.KeyPress, Text火打計算2.KeyPress, Text火打計算3.KeyPress
+    Private Sub Text火打計算1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text火打計算1.KeyPress, Text火打計算2.KeyPress, Text火打計算3.KeyPress
         ' Same filter as TextBox_KeyPress, but FormCAD55 is not accepted here.
         If e.KeyChar < My.Resources.FormCAD50 Or e.KeyChar > My.Resources.Form各パーツ30 Then
             If e.KeyChar <> My.Resources.StrTAB13 And _

@@ -36,7 +36,7 @@ Partial Module mh
     End Sub
 
     ''' <summary>
-    ''' One storey (Kai, as in CadData column 8) and one direction: Hoko 1 for the X lines, whose
+    ''' One storey (ClearJunTairyokuKabeHighlight, as in CadData column 8) and one direction: Hoko 1 for the X lines, whose
     ''' coordinate is a Y value, and 2 for the Y lines, whose coordinate is an X value. Floor
     ''' sections of kind Hoko (CadData column 6) are taken. Returns the number of rows filled.
     ''' </summary>

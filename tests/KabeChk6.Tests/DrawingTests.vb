@@ -365,7 +365,7 @@ Public Class DrawingTests
                f.属性編集ToolStripMenuItem.Enabled = True
                f.属性編集ToolStripMenuItem.PerformClick()
                Dim z = KabeChk6.My.MyProject.Forms.zokuseihensyu
-               z.Button呼出2.PerformClick()   ' opens the zone line panel (kar picks the four edges)
+               z.Button呼出2.PerformClick()   ' opens the zone line panel (FindKukakuSenRange picks the four edges)
                z.Radio壁線方向基点1.Checked = True
                z.Text壁線方向距離変更.Text = "1820"
                AnsweringYes(Sub() z.Button床区画線変更.PerformClick())
