@@ -1,6 +1,6 @@
 Public Class HelpForm
 
-    Private Sub Form8_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub HelpForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         '親フォームの中央に表示
         Me.Left = Int(maincad.Left + (maincad.Width - Me.Width) / 2)
@@ -15,7 +15,7 @@ Public Class HelpForm
         maincad.Timer2.Enabled = False
     End Sub
 
-    Private Sub Form8_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub HelpForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         HelpFormChk = False
         maincad.Enabled = True
         If JidoHozonChk Then

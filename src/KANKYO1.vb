@@ -158,7 +158,7 @@ Partial Public Class kankyo
             Case 3 : Radio火打面積3.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         End Select
     End Sub
-    Private Sub Radio伏図１_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Radio準６２.CheckedChanged, Radio準６１.CheckedChanged
+    Private Sub Radio準６２_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Radio準６２.CheckedChanged, Radio準６１.CheckedChanged
         Radio準６１.BackColor = System.Drawing.Color.FromKnownColor(KnownColor.Control)
         Radio準６２.BackColor = System.Drawing.Color.FromKnownColor(KnownColor.Control)
         Select Case sender.Tag
@@ -166,7 +166,7 @@ Partial Public Class kankyo
             Case 2 : Radio準６２.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         End Select
     End Sub
-    Private Sub Radio伏図２_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Radio準６５.CheckedChanged, Radio準６４.CheckedChanged, Radio準６３.CheckedChanged
+    Private Sub Radio準６５_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Radio準６５.CheckedChanged, Radio準６４.CheckedChanged, Radio準６３.CheckedChanged
         Radio準６３.BackColor = System.Drawing.Color.FromKnownColor(KnownColor.Control)
         Radio準６４.BackColor = System.Drawing.Color.FromKnownColor(KnownColor.Control)
         Radio準６５.BackColor = System.Drawing.Color.FromKnownColor(KnownColor.Control)
@@ -176,7 +176,7 @@ Partial Public Class kankyo
             Case 5 : Radio準６５.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         End Select
     End Sub
-    Private Sub Radio伏図３_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Radio準７２.CheckedChanged, Radio準７１.CheckedChanged
+    Private Sub Radio準７２_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Radio準７２.CheckedChanged, Radio準７１.CheckedChanged
         Radio準７１.BackColor = System.Drawing.Color.FromKnownColor(KnownColor.Control)
         Radio準７２.BackColor = System.Drawing.Color.FromKnownColor(KnownColor.Control)
         Select Case sender.Tag
@@ -184,7 +184,7 @@ Partial Public Class kankyo
             Case 2 : Radio準７２.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         End Select
     End Sub
-    Private Sub Radio伏図４_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Radio準７５.CheckedChanged, Radio準７４.CheckedChanged, Radio準７３.CheckedChanged
+    Private Sub Radio準７５_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Radio準７５.CheckedChanged, Radio準７４.CheckedChanged, Radio準７３.CheckedChanged
         Radio準７３.BackColor = System.Drawing.Color.FromKnownColor(KnownColor.Control)
         Radio準７４.BackColor = System.Drawing.Color.FromKnownColor(KnownColor.Control)
         Radio準７５.BackColor = System.Drawing.Color.FromKnownColor(KnownColor.Control)
@@ -206,7 +206,7 @@ Partial Public Class kankyo
     ''' Typed characters in these numeric fields are filtered here. Setting Handled to True drops
     ''' the character before it reaches the text box.
     ''' </summary>
-    Private Sub cud(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text制震分割.KeyPress, Text制震幅.KeyPress, Text制震高.KeyPress, Text制震基点.KeyPress, Text作図誤差.KeyPress, Text吸着距離.KeyPress, Textグリッド寸法.KeyPress, Text表示座標.KeyPress, Text自動保存時間.KeyPress, Text静岡性能ばらつき.KeyPress, Text地震係数.KeyPress, Text多雪最深積雪.KeyPress, Text第３種地盤係数.KeyPress, Text第２種地盤係数.KeyPress, Text第１種地盤係数.KeyPress, Text新基準重い階床.KeyPress, Text新基準軽い階床.KeyPress, Text新基準重い屋根.KeyPress, Text新基準軽い屋根.KeyPress, Text旧基準一般床.KeyPress, Text旧基準重い屋根.KeyPress, Text旧基準軽い屋根.KeyPress, Text斜め壁誤差.KeyPress, Text準５倍率.KeyPress, Text準４倍率.KeyPress, Text準３倍率.KeyPress, Text準２倍率.KeyPress, Text準１倍率.KeyPress, Text階高平家.KeyPress, Text階高２階.KeyPress, Text階高１階.KeyPress, Text横架平家.KeyPress, Text横架２階.KeyPress, Text横架１階.KeyPress, Text天井平家.KeyPress, Text天井２階.KeyPress, Text天井１階.KeyPress, Text小窓高.KeyPress, Text腰窓中.KeyPress, Text腰窓大.KeyPress, Text掃出高.KeyPress, TextＤＸＦ筋かい高.KeyPress, TextＤＸＦ筋かい底辺.KeyPress, TextＤＸＦ柱幅.KeyPress, TextＤＸＦ文字制限.KeyPress
+    Private Sub Text制震分割_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text制震分割.KeyPress, Text制震幅.KeyPress, Text制震高.KeyPress, Text制震基点.KeyPress, Text作図誤差.KeyPress, Text吸着距離.KeyPress, Textグリッド寸法.KeyPress, Text表示座標.KeyPress, Text自動保存時間.KeyPress, Text静岡性能ばらつき.KeyPress, Text地震係数.KeyPress, Text多雪最深積雪.KeyPress, Text第３種地盤係数.KeyPress, Text第２種地盤係数.KeyPress, Text第１種地盤係数.KeyPress, Text新基準重い階床.KeyPress, Text新基準軽い階床.KeyPress, Text新基準重い屋根.KeyPress, Text新基準軽い屋根.KeyPress, Text旧基準一般床.KeyPress, Text旧基準重い屋根.KeyPress, Text旧基準軽い屋根.KeyPress, Text斜め壁誤差.KeyPress, Text準５倍率.KeyPress, Text準４倍率.KeyPress, Text準３倍率.KeyPress, Text準２倍率.KeyPress, Text準１倍率.KeyPress, Text階高平家.KeyPress, Text階高２階.KeyPress, Text階高１階.KeyPress, Text横架平家.KeyPress, Text横架２階.KeyPress, Text横架１階.KeyPress, Text天井平家.KeyPress, Text天井２階.KeyPress, Text天井１階.KeyPress, Text小窓高.KeyPress, Text腰窓中.KeyPress, Text腰窓大.KeyPress, Text掃出高.KeyPress, TextＤＸＦ筋かい高.KeyPress, TextＤＸＦ筋かい底辺.KeyPress, TextＤＸＦ柱幅.KeyPress, TextＤＸＦ文字制限.KeyPress
         ' Characters are compared by code value. Anything outside the range ml.kfb to ml.kfc
         ' is refused unless it equals ml.kfd or ml.kfe.
         If e.KeyChar < ml.kfb Or e.KeyChar > ml.kfc Then

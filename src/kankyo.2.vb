@@ -4,7 +4,7 @@ Partial Public Class kankyo
     Sub New()
 
         ' この呼び出しはデザイナーで必要です。
-        tbw()
+        InitializeComponent()
 
         ' InitializeComponent() 呼び出しの後で初期化を追加します。
     End Sub
@@ -30,6 +30,6 @@ Partial Public Class kankyo
     ''' </summary>
     Dim ctv(2), ctw(2), ctx(6), cty(5, 1) As Object
     Dim cua As Boolean = False
-    Dim cub As Boolean = False
+    Dim FormLoading As Boolean = False
 
 End Class

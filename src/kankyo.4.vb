@@ -5,18 +5,18 @@ Partial Public Class kankyo
 
     ''' <summary>
     ''' The Checked and Text assignments below raise the controls' change events while the form is
-    ''' still loading. cub is True for the whole fill and goes back to False only at the end of the
+    ''' still loading. FormLoading is True for the whole fill and goes back to False only at the end of the
     ''' settings branch. In the read-only branch it stays True.
     ''' </summary>
-    Private Sub 壁の設定ToolStripButtonnin_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub kankyo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim i As Integer
         Dim zz As String = ""
 
         KankyoFormChk = True    'フォームが開いている時はTrue
 
 
-        cub = True
-        cuc = 0
+        FormLoading = True
+        HyojiNoteShown = 0
         ' Places the dialog at a fixed offset of 130 and 70 pixels from the main CAD window.
         Me.Left = maincad.Left + 130
         Me.Top = maincad.Top + 70
@@ -218,66 +218,66 @@ Partial Public Class kankyo
                 Radio第３種地盤.Checked = True
             End If
 
-            ' ctq and ctr index the seven X and Y grid-line radios from 0 to 6, and cts indexes
+            ' ToriSinXIndex and ToriSinYIndex index the seven X and Y grid-line radios from 0 to 6, and GentenCornerIndex indexes
             ' the four origin corners from 0 to 3. Values outside these ranges check nothing.
-            ctq = Val(KankyoSettei(300))
-            ctr = Val(KankyoSettei(301))
-            cts = Val(KankyoSettei(302))
+            ToriSinXIndex = Val(KankyoSettei(300))
+            ToriSinYIndex = Val(KankyoSettei(301))
+            GentenCornerIndex = Val(KankyoSettei(302))
 
-            If ctq = 0 Then
+            If ToriSinXIndex = 0 Then
                 Radio通り芯Ｘ1.Checked = True
             End If
-            If ctq = 1 Then
+            If ToriSinXIndex = 1 Then
                 Radio通り芯Ｘ2.Checked = True
             End If
-            If ctq = 2 Then
+            If ToriSinXIndex = 2 Then
                 Radio通り芯Ｘ3.Checked = True
             End If
-            If ctq = 3 Then
+            If ToriSinXIndex = 3 Then
                 Radio通り芯Ｘ4.Checked = True
             End If
-            If ctq = 4 Then
+            If ToriSinXIndex = 4 Then
                 Radio通り芯Ｘ5.Checked = True
             End If
-            If ctq = 5 Then
+            If ToriSinXIndex = 5 Then
                 Radio通り芯Ｘ6.Checked = True
             End If
-            If ctq = 6 Then
+            If ToriSinXIndex = 6 Then
                 Radio通り芯Ｘ7.Checked = True
             End If
 
-            If ctr = 0 Then
+            If ToriSinYIndex = 0 Then
                 Radio通り芯Ｙ1.Checked = True
             End If
-            If ctr = 1 Then
+            If ToriSinYIndex = 1 Then
                 Radio通り芯Ｙ2.Checked = True
             End If
-            If ctr = 2 Then
+            If ToriSinYIndex = 2 Then
                 Radio通り芯Ｙ3.Checked = True
             End If
-            If ctr = 3 Then
+            If ToriSinYIndex = 3 Then
                 Radio通り芯Ｙ4.Checked = True
             End If
-            If ctr = 4 Then
+            If ToriSinYIndex = 4 Then
                 Radio通り芯Ｙ5.Checked = True
             End If
-            If ctr = 5 Then
+            If ToriSinYIndex = 5 Then
                 Radio通り芯Ｙ6.Checked = True
             End If
-            If ctr = 6 Then
+            If ToriSinYIndex = 6 Then
                 Radio通り芯Ｙ7.Checked = True
             End If
 
-            If cts = 0 Then
+            If GentenCornerIndex = 0 Then
                 Radio原点左下.Checked = True
             End If
-            If cts = 1 Then
+            If GentenCornerIndex = 1 Then
                 Radio原点左上.Checked = True
             End If
-            If cts = 2 Then
+            If GentenCornerIndex = 2 Then
                 Radio原点右上.Checked = True
             End If
-            If cts = 3 Then
+            If GentenCornerIndex = 3 Then
                 Radio原点右下.Checked = True
             End If
 
@@ -324,8 +324,8 @@ Partial Public Class kankyo
                 Text自動保存時間.Enabled = False
             End If
 
-            ' ctz records the auto-save box as it stands once filled from JidoHozonChk.
-            ctz = Check自動保存.Checked
+            ' InitialJidoHozonChecked records the auto-save box as it stands once filled from JidoHozonChk.
+            InitialJidoHozonChecked = Check自動保存.Checked
 
             Check床重複.Checked = JuhukuUMUChk
             Text表示座標.Text = HyojiZahyo
@@ -506,15 +506,15 @@ Partial Public Class kankyo
                 Radio仕様２.Checked = True
             End If
 
-            ' ctu holds the ML.mxc() comparison for setting 281 and is also assigned to
+            ' TutiKabeBairituSetting holds the ML.mxc() comparison for setting 281 and is also assigned to
             ' Check土塗壁倍率.
             If KankyoSettei(281) = ML.mxc() Then
-                ctu = True
+                TutiKabeBairituSetting = True
             Else
-                ctu = False
+                TutiKabeBairituSetting = False
             End If
 
-            Check土塗壁倍率.Checked = ctu
+            Check土塗壁倍率.Checked = TutiKabeBairituSetting
 
             If KankyoSettei(100) = ML.mxc() Then
                 Check９００未満連続壁.Checked = True
@@ -596,14 +596,14 @@ Partial Public Class kankyo
             End If
 
             If KankyoSettei(280) = ML.mxc() Then
-                ctt = True
+                NchiKeisan1Chk = True
             Else
-                ctt = False
+                NchiKeisan1Chk = False
             End If
 
-            ' ctt is True only when setting 280 equals the ML.mxc() value. Any other content,
+            ' NchiKeisan1Chk is True only when setting 280 equals the ML.mxc() value. Any other content,
             ' including a missing value, selects method 2.
-            If ctt = True Then
+            If NchiKeisan1Chk = True Then
                 RadioＮ値計算１.Checked = True
             Else
                 RadioＮ値計算２.Checked = True
@@ -758,9 +758,9 @@ Partial Public Class kankyo
             ' Likewise Radio性能床倍率1 is always selected here, whatever was saved.
             KankyoSettei(103) = ML.kjj()
             Radio性能床倍率1.Checked = True
-            ' This is the last step of the settings branch. Anything that must still run with cub
+            ' This is the last step of the settings branch. Anything that must still run with FormLoading
             ' True has to be placed above this line.
-            cub = False
+            FormLoading = False
         Else
 
             ' Read-only mode shows only the hardware symbol table in a shorter window, with the

@@ -254,7 +254,7 @@ Partial Public Class kankyo
         End If
     End Sub
 
-    Private Sub Radio24号表_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioＭＳゴシック.CheckedChanged, RadioＭＳ明朝.CheckedChanged
+    Private Sub RadioＭＳゴシック_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioＭＳゴシック.CheckedChanged, RadioＭＳ明朝.CheckedChanged
         RadioＭＳゴシック.BackColor = Color.FromKnownColor(KnownColor.Control)
         RadioＭＳ明朝.BackColor = Color.FromKnownColor(KnownColor.Control)
 

@@ -1,7 +1,7 @@
 Partial Public Class kankyo
     Inherits System.Windows.Forms.Form
 
-    Private cuc As Integer
+    Private HyojiNoteShown As Integer
 
     ''' <summary>
     ''' All five are reset first so that only the chosen option stays highlighted.
@@ -28,8 +28,8 @@ Partial Public Class kankyo
                 Me.Radio表示5.BackColor = Color.FromArgb(192, 255, 255)
         End Select
 
-        ' While cub is True, only the highlighting changes and cuc keeps its value.
-        If cub Then
+        ' While FormLoading is True, only the highlighting changes and HyojiNoteShown keeps its value.
+        If FormLoading Then
             Exit Sub
         End If
 
@@ -37,17 +37,17 @@ Partial Public Class kankyo
             Exit Sub
         End If
 
-        ' The note shows only when cuc is 0, and any later click resets cuc to 0, so the note
+        ' The note shows only when HyojiNoteShown is 0, and any later click resets HyojiNoteShown to 0, so the note
         ' appears at most every other click. Both sides of And are always evaluated.
-        If cuc = 0 And CallByName(sender, ma.ml.kff(), CallType.Get) > 1 Then
+        If HyojiNoteShown = 0 And CallByName(sender, ma.ml.kff(), CallType.Get) > 1 Then
             MessageBox.Show(ma.ml.ΙΘ(), _
                                         ma.ml.ғ(), _
                                         MessageBoxButtons.OK, _
                                         MessageBoxIcon.Information, _
                                         MessageBoxDefaultButton.Button1)
-            cuc = 1
+            HyojiNoteShown = 1
         Else
-            cuc = 0
+            HyojiNoteShown = 0
         End If
 
 
@@ -103,7 +103,7 @@ Partial Public Class kankyo
         End If
     End Sub
 
-    Private Sub Button金物設定_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button金物等Def.Click
+    Private Sub Button金物等Def_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button金物等Def.Click
         ' Choosing No leaves every hardware field as it was.
         If MessageBox.Show(ma.ml.ΙΔ(), _
                 ma.ml.kfm(), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then

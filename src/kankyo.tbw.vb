@@ -3,7 +3,7 @@ Partial Public Class kankyo
 
     'メモ: 以下のプロシージャは kankyo の画面を作ります (Windows フォーム デザイナーの形式)。
     <System.Diagnostics.DebuggerStepThrough()> _
-    Private Sub tbw()
+    Private Sub InitializeComponent()
         Me.bwr = New System.ComponentModel.Container()
         Me.TabControl1 = New System.Windows.Forms.TabControl()
         Me.TabPage1 = New System.Windows.Forms.TabPage()

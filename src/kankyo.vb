@@ -182,12 +182,12 @@ Partial Public Class kankyo
     ''' types stored here are boxed, and under Option Strict On they need an explicit conversion
     ''' such as CInt or CStr when read back.
     ''' </summary>
-    Private savedValue1, ctq, ctr, cts As Object
+    Private savedValue1, ToriSinXIndex, ToriSinYIndex, GentenCornerIndex As Object
     ''' <summary>
     ''' Boolean fields start as False. Every flag here therefore reads False until code sets it.
     ''' </summary>
-    Private ctt As Boolean
-    Private ctu As Boolean
+    Private NchiKeisan1Chk As Boolean
+    Private TutiKabeBairituSetting As Boolean
     ''' <summary>
     ''' An array declared with empty parentheses is Nothing until it is assigned or ReDim'd. Length,
     ''' UBound or For Each on it before then throws.
@@ -200,7 +200,7 @@ Partial Public Class kankyo
     ''' last dimension. For example, (3, 5) can become (3, 9) but not (4, 5).
     ''' </summary>
     Private valueTable(,) As Object
-    Private ctz As Boolean
+    Private InitialJidoHozonChecked As Boolean
     Private flagD As Boolean
     Private flagE As Boolean
     ''' <summary>
