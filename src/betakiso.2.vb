@@ -4,7 +4,7 @@ Imports ma.ml
 Partial Public Class betakiso
     Inherits System.Windows.Forms.Form
 
-    Private TabVisibility As mj
+    Private TabVisibility As TabPageVisibility
 
     Private ActiveTabKind As Integer
     ''' <summary>
@@ -17,7 +17,7 @@ Partial Public Class betakiso
         Me.Height = 680
         ベタ基礎FormChk = True
         ToolTip1.ShowAlways = True                 'ToolTipを表示
-        TabVisibility = New mj(TabControl1)
+        TabVisibility = New TabPageVisibility(TabControl1)
         TabControl1.Top = 29
         TabControl1.Width = 850
         TabControl1.Height = 600

@@ -1382,8 +1382,8 @@ L2:
                 Else
                     pstr = ml.lpv & Format(mh.TyokuYukaMenseki(bpn), ml.kfa) & ml.Πζ & Format(mh.TyokuKoyaMenseki(bpn + 1), ml.kfa) & ml.lpw
                 End If
-                ' Padded to 17 by the count from mh.mi.LenB rather than Len.
-                pstr = Space(17 - mh.mi.LenB(pstr)) & pstr
+                ' Padded to 17 by the count from mh.StringByteLength.LenB rather than Len.
+                pstr = Space(17 - mh.StringByteLength.LenB(pstr)) & pstr
 
                 ms = g.MeasureString(pstr, stFont, 1000, sf)
                 cx = mh.PLeft + 53 - ms.Width
@@ -1537,7 +1537,7 @@ L4:
                 Else
                     pstr = Format(mh.TyokuYukaMenseki(bpn + 1), ml.kfa)
                 End If
-                pstr = Space(17 - mh.mi.LenB(pstr)) & pstr
+                pstr = Space(17 - mh.StringByteLength.LenB(pstr)) & pstr
                 ms = g.MeasureString(pstr, stFont, 1000, sf)
                 cx = mh.PLeft + 53 - ms.Width
                 cy = tenkyokuLimit - (ms.Height / 2)
@@ -1768,7 +1768,7 @@ L4:
                         pstr = Format(mh.TyokuYukaMenseki(3), ml.kfa)   '面積
                     End If
 
-                    pstr = Space(17 - mh.mi.LenB(pstr)) & pstr
+                    pstr = Space(17 - mh.StringByteLength.LenB(pstr)) & pstr
                     ms = g.MeasureString(pstr, stFont, 1000, sf)
                     cx = mh.PLeft + 53 - ms.Width
                     cy = tenkyokuLimit - (ms.Height / 2)

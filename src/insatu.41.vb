@@ -357,10 +357,10 @@ Partial Public Class insatu
                     End If
                 End If
 
-                ' This pad counts with mh.mi.LenB instead of Len and has no length check. Space
+                ' This pad counts with mh.StringByteLength.LenB instead of Len and has no length check. Space
                 ' raises an error for a negative count, so the text must be no longer than 10 in
                 ' LenB units.
-                i1 = Space(10 - mh.mi.LenB(i1)) & i1
+                i1 = Space(10 - mh.StringByteLength.LenB(i1)) & i1
                 S1 = ｺｳ.MeasureString(i1, PFont, 1000, Moji)
                 PMEa = mh.PLeft + 61 - S1.Width
                 PMEb = PMEi + (X * 3)
@@ -710,7 +710,7 @@ Partial Public Class insatu
                     End If
                 End If
 
-                i1 = Space(10 - mh.mi.LenB(i1)) & i1
+                i1 = Space(10 - mh.StringByteLength.LenB(i1)) & i1
                 S1 = ｺｳ.MeasureString(i1, PFont, 1000, Moji)
                 PMEa = mh.PLeft + 61 - S1.Width
                 PMEb = PMEi + (X * 3)

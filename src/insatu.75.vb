@@ -937,8 +937,8 @@ SkipInsatu4:
                     btV = Format(mh.KabeJusokuData3UX(px, 2) / 10, ml.KFA)
                 End If
             End If
-            ' This padding counts with mh.mi.LenB rather than Len, unlike the other columns.
-            btV = Space(10 - mh.mi.LenB(btV)) & btV
+            ' This padding counts with mh.StringByteLength.LenB rather than Len, unlike the other columns.
+            btV = Space(10 - mh.StringByteLength.LenB(btV)) & btV
             textSize = g.MeasureString(btV, myfont, 1000, stringdrawFormat)
             xx = mh.PLeft + 56 - textSize.Width
             yy = bqx + px * 3
@@ -1059,7 +1059,7 @@ SkipInsatu4:
                 End If
 
             End If
-            btV = Space(10 - mh.mi.LenB(btV)) & btV
+            btV = Space(10 - mh.StringByteLength.LenB(btV)) & btV
             textSize = g.MeasureString(btV, myfont, 1000, stringdrawFormat)
             xx = mh.PLeft + 147 - textSize.Width
             yy = bqx + px * 3

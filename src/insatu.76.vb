@@ -280,7 +280,7 @@ Partial Public Class insatu
         btv = CStr(Format(Mens(0), ma.ml.kfa()))
         ' The value is padded to 10 by LenB. If LenB returns more than 10, Space gets a negative
         ' count and raises an error, and the page falls through to ErrorPrint.
-        btv = Space(10 - ma.mh.mi.LenB(btv)) + btv
+        btv = Space(10 - ma.mh.StringByteLength.LenB(btv)) + btv
         zSize2 = sg1.MeasureString(btv, FontBase, 1000, format1)
         p1 = ma.mh.PLeft + 35 - zSize2.Width
         p5 = bqx - (zSize2.Height / 2)
@@ -314,7 +314,7 @@ Partial Public Class insatu
             btv = CStr(Format(Fix(ma.mh.JisinRyoku(bpn) * Mens(0) * 1000) / 1000, ma.ml.kfa))
         End If
 
-        btv = Space(10 - ma.mh.mi.LenB(btv)) + btv
+        btv = Space(10 - ma.mh.StringByteLength.LenB(btv)) + btv
 
         sg1.DrawString(btv, FontBase, Brushes.Black, p1, p5)
 
@@ -338,7 +338,7 @@ Row1Right:
         sg1.DrawString(btv, FontBase, Brushes.Black, p1, p5)
 
         btv = CStr(Format(Mens(1), ma.ml.kfa()))
-        btv = Space(10 - ma.mh.mi.LenB(btv)) + btv
+        btv = Space(10 - ma.mh.StringByteLength.LenB(btv)) + btv
         zSize2 = sg1.MeasureString(btv, FontBase, 1000, format1)
         p1 = ma.mh.PLeft + 126 - zSize2.Width
         p5 = bqx - (zSize2.Height / 2)
@@ -367,7 +367,7 @@ Row1Right:
         ElseIf bpn = 3 Then
             btv = CStr(Format(Fix(ma.mh.JisinRyoku(bpn) * Mens(1) * 1000) / 1000, ma.ml.kfa))
         End If
-        btv = Space(10 - ma.mh.mi.LenB(btv)) + btv
+        btv = Space(10 - ma.mh.StringByteLength.LenB(btv)) + btv
         sg1.DrawString(btv, FontBase, Brushes.Black, p1, p5)
 
 Row1End:
@@ -410,7 +410,7 @@ Row2:
         p5 = bqx - zSize2.Height / 2
         sg1.DrawString(btv, FontBase, Brushes.Black, p1, p5)
         btv = CStr(Format(Mens(0), ma.ml.kfa()))
-        btv = Space(10 - ma.mh.mi.LenB(btv)) + btv
+        btv = Space(10 - ma.mh.StringByteLength.LenB(btv)) + btv
         zSize2 = sg1.MeasureString(btv, FontBase, 1000, format1)
         p1 = ma.mh.PLeft + 35 - zSize2.Width
         p5 = bqx - zSize2.Height / 2
@@ -436,7 +436,7 @@ Row2:
         ElseIf bpn = 2 Then
             btv = CStr(Format(Fix(ma.mh.SonotaJisinRyoku(2, 1) * Mens(0) * 1000) / 1000, ma.ml.kfa))
         End If
-        btv = Space(10 - ma.mh.mi.LenB(btv)) + btv
+        btv = Space(10 - ma.mh.StringByteLength.LenB(btv)) + btv
         sg1.DrawString(btv, FontBase, Brushes.Black, p1, p5)
 
 Row2Right:
@@ -458,7 +458,7 @@ Row2Right:
         sg1.DrawString(btv, FontBase, Brushes.Black, p1, p5)
 
         btv = CStr(Format(Mens(1), ma.ml.kfa()))
-        btv = Space(10 - ma.mh.mi.LenB(btv)) + btv
+        btv = Space(10 - ma.mh.StringByteLength.LenB(btv)) + btv
         zSize2 = sg1.MeasureString(btv, FontBase, 1000, format1)
         p1 = ma.mh.PLeft + 126 - zSize2.Width
         p5 = bqx - zSize2.Height / 2
@@ -484,7 +484,7 @@ Row2Right:
         ElseIf bpn = 2 Then
             btv = CStr(Format(Fix(ma.mh.SonotaJisinRyoku(2, 1) * Mens(1) * 1000) / 1000, ma.ml.kfa))
         End If
-        btv = Space(10 - ma.mh.mi.LenB(btv)) + btv
+        btv = Space(10 - ma.mh.StringByteLength.LenB(btv)) + btv
         sg1.DrawString(btv, FontBase, Brushes.Black, p1, p5)
 
 Row2End:
@@ -523,7 +523,7 @@ Row3:
                 p5 = bqx - zSize2.Height / 2
                 sg1.DrawString(btv, FontBase, Brushes.Black, p1, p5)
                 btv = CStr(Format(Mens(0), ma.ml.kfa()))
-                btv = Space(10 - ma.mh.mi.LenB(btv)) + btv
+                btv = Space(10 - ma.mh.StringByteLength.LenB(btv)) + btv
                 zSize2 = sg1.MeasureString(btv, FontBase, 1000, format1)
                 p1 = ma.mh.PLeft + 35 - zSize2.Width
                 p5 = bqx - zSize2.Height / 2
@@ -532,7 +532,7 @@ Row3:
                 btv = ma.mh.SonotaJisinRyoku(1, 2)
                 ' Row 3 pads this coefficient to 8 and right-aligns it at 52. Rows 1 and 2 centre
                 ' it at 49.
-                btv = Space(8 - ma.mh.mi.LenB(btv)) + btv
+                btv = Space(8 - ma.mh.StringByteLength.LenB(btv)) + btv
                 zSize2 = sg1.MeasureString(btv, FontBase, 1000, format1)
                 p1 = ma.mh.PLeft + 52 - zSize2.Width
                 p5 = bqx - zSize2.Height / 2
@@ -545,7 +545,7 @@ Row3:
                 p5 = bqx - zSize2.Height / 2
 
                 btv = CStr(Format(Fix(ma.mh.SonotaJisinRyoku(1, 2) * Mens(0) * 1000) / 1000, ma.ml.kfa))
-                btv = Space(10 - ma.mh.mi.LenB(btv)) + btv
+                btv = Space(10 - ma.mh.StringByteLength.LenB(btv)) + btv
                 sg1.DrawString(btv, FontBase, Brushes.Black, p1, p5)
 
             End If
@@ -560,14 +560,14 @@ Row3Right:
                 p5 = bqx - zSize2.Height / 2
                 sg1.DrawString(btv, FontBase, Brushes.Black, p1, p5)
                 btv = CStr(Format(Mens(1), ma.ml.kfa()))
-                btv = Space(10 - ma.mh.mi.LenB(btv)) + btv
+                btv = Space(10 - ma.mh.StringByteLength.LenB(btv)) + btv
                 zSize2 = sg1.MeasureString(btv, FontBase, 1000, format1)
                 p1 = ma.mh.PLeft + 126 - zSize2.Width
                 p5 = bqx - zSize2.Height / 2
                 sg1.DrawString(btv, FontBase, Brushes.Black, p1, p5)
 
                 btv = ma.mh.SonotaJisinRyoku(1, 2)
-                btv = Space(8 - ma.mh.mi.LenB(btv)) + btv
+                btv = Space(8 - ma.mh.StringByteLength.LenB(btv)) + btv
                 zSize2 = sg1.MeasureString(btv, FontBase, 1000, format1)
                 p1 = ma.mh.PLeft + 143 - zSize2.Width
                 p5 = bqx - zSize2.Height / 2
@@ -579,7 +579,7 @@ Row3Right:
                 p5 = bqx - zSize2.Height / 2
 
                 btv = CStr(Format(Fix(ma.mh.SonotaJisinRyoku(1, 2) * Mens(1) * 1000) / 1000, ma.ml.kfa))
-                btv = Space(10 - ma.mh.mi.LenB(btv)) + btv
+                btv = Space(10 - ma.mh.StringByteLength.LenB(btv)) + btv
                 sg1.DrawString(btv, FontBase, Brushes.Black, p1, p5)
             End If
 
@@ -613,7 +613,7 @@ Row4:
                 p5 = bqx - zSize2.Height / 2
                 sg1.DrawString(btv, FontBase, Brushes.Black, p1, p5)
                 btv = CStr(Format(Mens(0), ma.ml.kfa()))
-                btv = Space(10 - ma.mh.mi.LenB(btv)) + btv
+                btv = Space(10 - ma.mh.StringByteLength.LenB(btv)) + btv
                 zSize2 = sg1.MeasureString(btv, FontBase, 1000, format1)
                 p1 = ma.mh.PLeft + 35 - zSize2.Width
                 p5 = bqx - zSize2.Height / 2
@@ -668,7 +668,7 @@ Row4:
                 ElseIf bpn = 3 Then
                     btv = CStr(Format(Fix(ma.mh.JisinRyoku(bpn) * Mens(0) * 1000) / 1000, ma.ml.kfa))
                 End If
-                btv = Space(10 - ma.mh.mi.LenB(btv)) + btv
+                btv = Space(10 - ma.mh.StringByteLength.LenB(btv)) + btv
                 sg1.DrawString(btv, FontBase, Brushes.Black, p1, p5)
             End If
 
@@ -681,7 +681,7 @@ Row4:
                 p5 = bqx - zSize2.Height / 2
                 sg1.DrawString(btv, FontBase, Brushes.Black, p1, p5)
                 btv = CStr(Format(Mens(1), ma.ml.kfa()))
-                btv = Space(10 - ma.mh.mi.LenB(btv)) + btv
+                btv = Space(10 - ma.mh.StringByteLength.LenB(btv)) + btv
                 zSize2 = sg1.MeasureString(btv, FontBase, 1000, format1)
                 p1 = ma.mh.PLeft + 126 - zSize2.Width
                 p5 = bqx - zSize2.Height / 2
@@ -731,7 +731,7 @@ Row4:
                 ElseIf bpn = 3 Then
                     btv = CStr(Format(Fix(ma.mh.JisinRyoku(bpn) * Mens(1) * 1000) / 1000, ma.ml.kfa))
                 End If
-                btv = Space(10 - ma.mh.mi.LenB(btv)) + btv
+                btv = Space(10 - ma.mh.StringByteLength.LenB(btv)) + btv
                 sg1.DrawString(btv, FontBase, Brushes.Black, p1, p5)
             End If
 
@@ -752,14 +752,14 @@ Row4:
         ' The total area is printed as stored, without the two-decimal rounding applied to the
         ' rows above.
         btv = CStr(Format(ma.mh.MaxTakakuMenseki(bpn, 0), ma.ml.kfa()))
-        btv = Space(10 - ma.mh.mi.LenB(btv)) + btv
+        btv = Space(10 - ma.mh.StringByteLength.LenB(btv)) + btv
         zSize2 = sg1.MeasureString(btv, FontBase, 1000, format1)
         p1 = ma.mh.PLeft + 35 - zSize2.Width
         p5 = bqx - (zSize2.Height / 2)
         sg1.DrawString(btv, FontBase, Brushes.Black, p1, p5)
 
         btv = CStr(Format(ma.mh.MaxTakakuMenseki(bpn, 1), ma.ml.kfa()))
-        btv = Space(10 - ma.mh.mi.LenB(btv)) + btv
+        btv = Space(10 - ma.mh.StringByteLength.LenB(btv)) + btv
         zSize2 = sg1.MeasureString(btv, FontBase, 1000, format1)
         p1 = ma.mh.PLeft + 126 - zSize2.Width
         p5 = bqx - (zSize2.Height / 2)
@@ -768,14 +768,14 @@ Row4:
         ' The required wall length shown here may be the 0 written at the top of the method when
         ' its area was 0.
         btv = CStr(Format(ma.mh.HituyoKabe1P4Y(bpn, 0), ma.ml.kfa()))
-        btv = Space(10 - ma.mh.mi.LenB(btv)) + btv
+        btv = Space(10 - ma.mh.StringByteLength.LenB(btv)) + btv
         zSize2 = sg1.MeasureString(btv, FontBase, 1000, format1)
         p1 = ma.mh.PLeft + 76 - zSize2.Width
         p5 = bqx - (zSize2.Height / 2)
         sg1.DrawString(btv, FontBase, Brushes.Black, p1, p5)
 
         btv = CStr(Format(ma.mh.HituyoKabe1P4Y(bpn, 1), ma.ml.kfa()))
-        btv = Space(10 - ma.mh.mi.LenB(btv)) + btv
+        btv = Space(10 - ma.mh.StringByteLength.LenB(btv)) + btv
         zSize2 = sg1.MeasureString(btv, FontBase, 1000, format1)
         p1 = ma.mh.PLeft + 167 - zSize2.Width
         p5 = bqx - (zSize2.Height / 2)
@@ -886,7 +886,7 @@ Row4:
             If bpn = 3 Then
                 btv = CStr(Format(ma.mh.KabeJusokuData3LY(n1, 0) / 1000, ma.ml.lmt()))
             End If
-            btv = Space(10 - ma.mh.mi.LenB(btv)) + btv
+            btv = Space(10 - ma.mh.StringByteLength.LenB(btv)) + btv
             zSize2 = sg1.MeasureString(btv, FontBase, 1000, format1)
             p1 = ma.mh.PLeft + 19 - zSize2.Width
             ' Table rows are spaced 3 apart and placed by their top edge, not centred on bqx as
@@ -961,7 +961,7 @@ Row4:
                 ' enables the footnote at the end.
                 n5 = 10
             End If
-            btv = Space(10 - ma.mh.mi.LenB(btv)) + btv
+            btv = Space(10 - ma.mh.StringByteLength.LenB(btv)) + btv
             zSize2 = sg1.MeasureString(btv, FontBase, 1000, format1)
             p1 = ma.mh.PLeft + 37 - zSize2.Width
             p5 = bqx + (n1 * 3)
@@ -997,7 +997,7 @@ Row4:
 
                 End If
             End If
-            btv = Space(10 - ma.mh.mi.LenB(btv)) + btv
+            btv = Space(10 - ma.mh.StringByteLength.LenB(btv)) + btv
             zSize2 = sg1.MeasureString(btv, FontBase, 1000, format1)
             p1 = ma.mh.PLeft + 56 - zSize2.Width
             p5 = bqx + (n1 * 3)
@@ -1014,7 +1014,7 @@ Row4:
                 btv = Format(ma.mh.KabeJusokuData3LY(n1, 3), ma.ml.kfa)
             End If
 
-            btv = Space(10 - ma.mh.mi.LenB(btv)) + btv
+            btv = Space(10 - ma.mh.StringByteLength.LenB(btv)) + btv
             zSize2 = sg1.MeasureString(btv, FontBase, 1000, format1)
             p1 = ma.mh.PLeft + 76 - zSize2.Width
             p5 = bqx + (n1 * 3)
@@ -1035,7 +1035,7 @@ Row4:
                 btv = CStr(Format(ma.mh.KabeJusokuData3RY(n1, 0) / 1000, ma.ml.lmt()))
             End If
 
-            btv = Space(10 - ma.mh.mi.LenB(btv)) + btv
+            btv = Space(10 - ma.mh.StringByteLength.LenB(btv)) + btv
             zSize2 = sg1.MeasureString(btv, FontBase, 1000, format1)
             p1 = ma.mh.PLeft + 110 - zSize2.Width
             p5 = bqx + (n1 * 3)
@@ -1095,7 +1095,7 @@ Row4:
                 If Jusho = 20 Then strTKjokenMrnj = ma.ml.oxl()
                 n5 = 10
             End If
-            btv = Space(10 - ma.mh.mi.LenB(btv)) + btv
+            btv = Space(10 - ma.mh.StringByteLength.LenB(btv)) + btv
             zSize2 = sg1.MeasureString(btv, FontBase, 1000, format1)
             p1 = ma.mh.PLeft + 128 - zSize2.Width
             p5 = bqx + (n1 * 3)
@@ -1123,7 +1123,7 @@ Row4:
                     btv = Format(ma.mh.KabeJusokuData3RY(n1, 2) / 10, ma.ml.kfa)
                 End If
             End If
-            btv = Space(10 - ma.mh.mi.LenB(btv)) + btv
+            btv = Space(10 - ma.mh.StringByteLength.LenB(btv)) + btv
             zSize2 = sg1.MeasureString(btv, FontBase, 1000, format1)
             p1 = ma.mh.PLeft + 147 - zSize2.Width
             p5 = bqx + (n1 * 3)
@@ -1138,7 +1138,7 @@ Row4:
             If bpn = 3 Then
                 btv = Format(ma.mh.KabeJusokuData3RY(n1, 3), ma.ml.kfa)
             End If
-            btv = Space(10 - ma.mh.mi.LenB(btv)) + btv
+            btv = Space(10 - ma.mh.StringByteLength.LenB(btv)) + btv
             zSize2 = sg1.MeasureString(btv, FontBase, 1000, format1)
             p1 = ma.mh.PLeft + 167 - zSize2.Width
             p5 = bqx + (n1 * 3)
@@ -1168,14 +1168,14 @@ Row4:
         sg1.DrawString(btv, FontBase, Brushes.Black, p1, p5)
 
         btv = CStr(Format(ma.mh.SumKabe1P4Y(bpn, 0), ma.ml.kfa()))
-        btv = Space(10 - ma.mh.mi.LenB(btv)) + btv
+        btv = Space(10 - ma.mh.StringByteLength.LenB(btv)) + btv
         zSize2 = sg1.MeasureString(btv, FontBase, 1000, format1)
         p1 = ma.mh.PLeft + 76 - zSize2.Width
         p5 = bqx - (zSize2.Height / 2)
         sg1.DrawString(btv, FontBase, Brushes.Black, p1, p5)
 
         btv = CStr(Format(ma.mh.SumKabe1P4Y(bpn, 1), ma.ml.kfa()))
-        btv = Space(10 - ma.mh.mi.LenB(btv)) + btv
+        btv = Space(10 - ma.mh.StringByteLength.LenB(btv)) + btv
         zSize2 = sg1.MeasureString(btv, FontBase, 1000, format1)
         p1 = ma.mh.PLeft + 167 - zSize2.Width
         p5 = bqx - (zSize2.Height / 2)
@@ -1197,14 +1197,14 @@ Row4:
 
         ' The ratio shown is the value after the zeroing at the top of the method.
         btv = CStr(Format(ma.mh.JusokuRituY(bpn, 0), ma.ml.kfa()))
-        btv = Space(10 - ma.mh.mi.LenB(btv)) + btv
+        btv = Space(10 - ma.mh.StringByteLength.LenB(btv)) + btv
         zSize2 = sg1.MeasureString(btv, FontBase, 1000, format1)
         p1 = ma.mh.PLeft + 76 - zSize2.Width
         p5 = bqx - (zSize2.Height / 2)
         sg1.DrawString(btv, FontBase, Brushes.Black, p1, p5)
 
         btv = CStr(Format(ma.mh.JusokuRituY(bpn, 1), ma.ml.kfa()))
-        btv = Space(10 - ma.mh.mi.LenB(btv)) + btv
+        btv = Space(10 - ma.mh.StringByteLength.LenB(btv)) + btv
         zSize2 = sg1.MeasureString(btv, FontBase, 1000, format1)
         p1 = ma.mh.PLeft + 167 - zSize2.Width
         p5 = bqx - (zSize2.Height / 2)

@@ -176,7 +176,7 @@ Partial Public Class kankyo
     Friend WithEvents Button金物等Def As System.Windows.Forms.Button
     Friend WithEvents Label167 As System.Windows.Forms.Label
 
-    Private settingsData As ma.mh.mj
+    Private settingsData As ma.mh.TabPageVisibility
     ''' <summary>
     ''' In VB.NET the As clause applies to every name in the list, so all four are Object. Value
     ''' types stored here are boxed, and under Option Strict On they need an explicit conversion

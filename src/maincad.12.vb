@@ -611,17 +611,17 @@ Partial Public Class maincad
             If mh.KabeYoso(jd, 0) <> "" Then
                 wordtxt = mh.KabeYoso(jd, 0)
                 ListBox8.Items.Add(ml.ц & mh.KabeYoso(jd, 0))
-                ja = mh.mi.LenB(wordtxt)
+                ja = mh.StringByteLength.LenB(wordtxt)
             End If
             If mh.KabeYoso(jd, 1) <> "" Then
                 wordtxt = mh.KabeYoso(jd, 1)
                 ListBox8.Items.Add(ml.ц & mh.KabeYoso(jd, 1))
-                jb = mh.mi.LenB(wordtxt)
+                jb = mh.StringByteLength.LenB(wordtxt)
             End If
             If mh.KabeYoso(jd, 2) <> "" Then
                 wordtxt = mh.KabeYoso(jd, 2)
                 ListBox8.Items.Add(ml.ц & mh.KabeYoso(jd, 2))
-                jc = mh.mi.LenB(wordtxt)
+                jc = mh.StringByteLength.LenB(wordtxt)
             End If
 
             ' After these two comparisons, ja holds the largest of the three LenB values.

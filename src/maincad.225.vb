@@ -1,7 +1,7 @@
 Partial Public Class maincad
     Inherits Form
 
-    Private MainTabPageSwitcher As ma.mh.mj
+    Private MainTabPageSwitcher As ma.mh.TabPageVisibility
     Private SixByteCutText As String
 
     Private Sub 補助線連結ToolStripMenuItem_Click(ja As Object, jb As EventArgs) Handles 補助線連結ToolStripMenuItem.Click, Button分割角連結.Click

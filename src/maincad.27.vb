@@ -27,7 +27,7 @@ Partial Public Class maincad
     ''' prompts, counters and ClearZeroEarthquakeLabels.
     ''' </summary>
     Dim isLoading As Boolean
-    Dim tabPageHelper As ma.mh.mj
+    Dim tabPageHelper As ma.mh.TabPageVisibility
 
     ''' <summary>
     ''' Val reads any leading numeric text, and text that does not start with a number reads as 0. A

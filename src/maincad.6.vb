@@ -481,7 +481,7 @@ NETROCK:
 
         Siyoban = ""
 
-        MainTabPageSwitcher = New ma.mh.mj(TabControl1)
+        MainTabPageSwitcher = New ma.mh.TabPageVisibility(TabControl1)
 
         ' Items 50 to 75 inclusive, 26 integer entries.
         For k = 50 To 75

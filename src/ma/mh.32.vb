@@ -3,7 +3,7 @@ Namespace Global.ma
 Partial Module mh
 
 
-    Public Class mi
+    Public Class StringByteLength
         ''' <summary>
         ''' A null string throws rather than returning zero.
         ''' </summary>
@@ -12,7 +12,7 @@ Partial Module mh
         End Function
     End Class
 
-    Public Class mj
+    Public Class TabPageVisibility
 
         Dim pageStates() As TabPageState = Nothing
         Dim tabs As TabControl = Nothing

@@ -24,7 +24,7 @@ Public Class FileJobTests
         ' file holds them: with the stand-DragInProgress, the file's name and SetDefaultKankyoSettei's defaults are hidden values.
         mh.KankyoSettei(310) = "2900" : mh.KankyoSettei(311) = "2900" : mh.KankyoSettei(312) = "2900"
         mh.KankyoSettei(340) = "13" : mh.KankyoSettei(342) = "24"
-        ' Under Mono, TabPages.Clear (mh.mj.ChangeTabPageVisible) throws while the focus is inside a page.
+        ' Under Mono, TabPages.Clear (mh.TabPageVisibility.ChangeTabPageVisible) throws while the focus is inside a page.
         f.ActiveControl = f.TabControl1
         Harness.Answer = Yes
         ' When FileNew changes the grid radio, its handler fails for want of a hidden value

@@ -93,7 +93,7 @@ Public Module Harness
         Next
         f.Enabled = True
         f.MenuStrip1.Enabled = True : f.ToolStrip1.Enabled = True : f.TabControl1.Enabled = True
-        ' Under Mono, TabPages.Clear (mh.mj.ChangeTabPageVisible) throws while the focus is inside a page.
+        ' Under Mono, TabPages.Clear (mh.TabPageVisibility.ChangeTabPageVisible) throws while the focus is inside a page.
         f.ActiveControl = f.TabControl1
         Dim iiy = GetField(f, "MainTabPageSwitcher")
         For i = 0 To CType(GetField(iiy, "pageStates"), Array).Length - 1
