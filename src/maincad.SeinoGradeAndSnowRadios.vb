@@ -148,7 +148,7 @@ Partial Public Class maincad
     End Sub
 
     ''' <summary>
-    ''' The snow inputs are open only with snow; the reset that checks Radio積雪無 (mh.2.vb) leaves
+    ''' The snow inputs are open only with snow; the reset that checks Radio積雪無 (mh.FileNew.vb) leaves
     ''' them disabled.
     ''' </summary>
     Private Sub Radio積雪_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Radio積雪有.CheckedChanged, Radio積雪無.CheckedChanged

@@ -163,7 +163,7 @@ Partial Public Class zokuseihensyu
         ElseIf k2 = 5 Then
             ListBox8.Items.Add(ml.F24 & Format(k4, ml.kfa))
 
-            ' Pairings, as in zokuseihensyu.3.vb: з uses rows 0 and 2, и rows 0 and 3, й rows 0
+            ' Pairings, as in zokuseihensyu.FormLoad.vb: з uses rows 0 and 2, и rows 0 and 3, й rows 0
             ' and 4, Ќ rows 1 and 2, Њ rows 1 and 3, Ј rows 1 and 4. An empty entry shows F25 so
             ' the list keeps two lines, and a name matching none lists the strength alone.
             If MenZaiSeino(5, 0) = ml.з Then

@@ -30,7 +30,7 @@ Public Class ReferenceTests
                mh.HayamiHyoChk = False
                k = KabeChk6.My.MyProject.Forms.SankozuSansyo
                k.ShowInTaskbar = True
-               ' The button sits in Group多雪区域, which a grade-1 plan disables (MainCAD.25): its handler is called.
+               ' The button sits in Group多雪区域, which a grade-1 plan disables (maincad.FloorAreaChecksAndGroundRoofRadios.vb): its handler is called.
                Invoke(f, "Button早見表呼出_Click", f.Button早見表呼出, EventArgs.Empty)
            End Sub)
         Settle()
