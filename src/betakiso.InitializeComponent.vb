@@ -43,7 +43,7 @@ Partial Public Class betakiso
     'メモ: 以下のプロシージャはフォームの部品を作成して配置します。
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.mx = New System.ComponentModel.Container()
+        Me.components = New System.ComponentModel.Container()
         Me.Text水平建物h3 = New System.Windows.Forms.TextBox()
         Me.Text水平建物h4 = New System.Windows.Forms.TextBox()
         Me.Label37 = New System.Windows.Forms.Label()
@@ -655,7 +655,7 @@ Partial Public Class betakiso
         Me.Text係数My1 = New System.Windows.Forms.TextBox()
         Me.Text係数Mx2 = New System.Windows.Forms.TextBox()
         Me.Text係数Mx1 = New System.Windows.Forms.TextBox()
-        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.mx)
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         Me.Comboスラブ断面Fc = New System.Windows.Forms.ComboBox()
         Me.Combo基礎梁Fc = New System.Windows.Forms.ComboBox()
         Me.Labelスラブ断面WWS = New System.Windows.Forms.Label()

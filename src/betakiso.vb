@@ -1,7 +1,7 @@
 Partial Public Class betakiso
     Inherits System.Windows.Forms.Form
 
-    Private mx As System.ComponentModel.IContainer
+    Private components As System.ComponentModel.IContainer
 
     Private 接地圧RadioFirstDone As Integer = 0
     Private スラブ断面RadioFirstDone As Integer = 0
@@ -53,13 +53,13 @@ Partial Public Class betakiso
     <System.Diagnostics.DebuggerNonUserCode()>
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         Try
-            ' mx is Nothing when the form holds no components. When disposing is False, only
+            ' components is Nothing when the form holds no components. When disposing is False, only
             ' the base cleanup runs.
-            If disposing AndAlso mx IsNot Nothing Then
-                mx.Dispose()
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
             End If
         Finally
-            ' Finally makes the base form release its own resources even when disposing mx
+            ' Finally makes the base form release its own resources even when disposing components
             ' throws.
             MyBase.Dispose(disposing)
         End Try

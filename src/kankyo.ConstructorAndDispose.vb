@@ -13,8 +13,8 @@ Partial Public Class kankyo
     <System.Diagnostics.DebuggerNonUserCode()>
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         Try
-            If disposing AndAlso bwr IsNot Nothing Then
-                bwr.Dispose()
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
             End If
         Finally
             ' In Finally, so the base form is disposed even when releasing components throws.
@@ -23,7 +23,7 @@ Partial Public Class kankyo
     End Sub
 
     'Windows フォーム デザイナーで必要です。
-    Private bwr As System.ComponentModel.IContainer
+    Private components As System.ComponentModel.IContainer
 
     ''' <summary>
     ''' Bounds are inclusive: ctv has three slots, ctx seven, cty six by two.

@@ -4,7 +4,7 @@ Partial Public Class kankyo
     'メモ: 以下のプロシージャは kankyo の画面を作ります (Windows フォーム デザイナーの形式)。
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.bwr = New System.ComponentModel.Container()
+        Me.components = New System.ComponentModel.Container()
         Me.TabControl1 = New System.Windows.Forms.TabControl()
         Me.TabPage1 = New System.Windows.Forms.TabPage()
         Me.TabPage2 = New System.Windows.Forms.TabPage()

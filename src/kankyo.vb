@@ -6,7 +6,6 @@ Partial Public Class kankyo
     ''' This form's controls are all declared as fields below. The components container starts as
     ''' Nothing, like any reference field, so code that reads it must allow for that.
     ''' </summary>
-    Private components As System.ComponentModel.IContainer
     Friend WithEvents GroupBox50 As System.Windows.Forms.GroupBox
     Friend WithEvents Label98 As System.Windows.Forms.Label
     Friend WithEvents Label99 As System.Windows.Forms.Label

@@ -3,7 +3,7 @@ Partial Public Class zokuseihensyu
 
 #Region "変数"
 
-    Private jlh As System.ComponentModel.IContainer        ' Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer        ' Required by the Windows Form Designer
     Private LastShownSelection(4) As Object        'データ開始位置（1）
     Private SutiNyurokuEnds(4) As Object        'データ開始位置（2）
 
@@ -35,12 +35,12 @@ Partial Public Class zokuseihensyu
     'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-        ' The Finally block makes the base Dispose run even when disposing jlh throws.
+        ' The Finally block makes the base Dispose run even when disposing components throws.
         Try
             ' When disposing is False the call comes from the finalizer, so managed components are
-            ' left alone, and jlh is Nothing if no components were created.
-            If disposing AndAlso jlh IsNot Nothing Then
-                jlh.Dispose()
+            ' left alone, and components is Nothing if no components were created.
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
             End If
         Finally
             MyBase.Dispose(disposing)

@@ -6,7 +6,7 @@ Partial Class zokuseihensyu
     'コード エディターを使って変更しないでください。
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.jlh = New System.ComponentModel.Container()
+        Me.components = New System.ComponentModel.Container()
         Me.Group壁倍率 = New System.Windows.Forms.GroupBox()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.TextBox1 = New System.Windows.Forms.TextBox()
@@ -299,8 +299,8 @@ Partial Class zokuseihensyu
         Me.Button呼出 = New System.Windows.Forms.Button()
         Me.Button合成 = New System.Windows.Forms.Button()
         Me.Button転写 = New System.Windows.Forms.Button()
-        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.jlh)
-        Me.Timer1 = New System.Windows.Forms.Timer(Me.jlh)
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
+        Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
         Me.Text区画名称 = New System.Windows.Forms.TextBox()
         Me.Radio面材４５ = New System.Windows.Forms.RadioButton()
         Me.Radio面材４４ = New System.Windows.Forms.RadioButton()

@@ -2,8 +2,6 @@
 Partial Public Class zokuseihensyu
     Inherits System.Windows.Forms.Form
 
-    'Windows フォーム デザイナーで必要です。
-    Private components As System.ComponentModel.IContainer
 
     ''' <summary>
     ''' An Integer field starts at 0 until it is set.
