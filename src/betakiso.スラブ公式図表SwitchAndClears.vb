@@ -47,7 +47,7 @@ Partial Public Class betakiso
         ' the shared reset above applies and スラブ公式図表Switched keeps its value.
         If Radioスラブ条件1.Checked = True Then
         ElseIf Radioスラブ条件2.Checked = True Then
-            Radioスラブ条件2.BackColor = System.Drawing.Color.FromArgb((CType(192, Integer)), (CType(255, Integer)), (CType(255, Integer)))
+            Radioスラブ条件2.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
             ' スラブ計算条件 is one less than the condition number: 2→1, 3→2, 5→4, 6→5.
             スラブ計算条件 = 1
             Labelスラブ断面支持.Text = ma.ml.ΥΒ()
@@ -85,7 +85,7 @@ Partial Public Class betakiso
                 Labelスラブ断面短Wx.Visible = False
             End If
         ElseIf Radioスラブ条件3.Checked = True Then
-            Radioスラブ条件3.BackColor = System.Drawing.Color.FromArgb((CType(192, Integer)), (CType(255, Integer)), (CType(255, Integer)))
+            Radioスラブ条件3.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
             スラブ計算条件 = 2
             Labelスラブ断面支持.Text = ma.ml.ΥΓ()
             If Not スラブ公式図表Switched Then
@@ -115,7 +115,7 @@ Partial Public Class betakiso
             End If
         ElseIf Radioスラブ条件4.Checked = True Then
         ElseIf Radioスラブ条件5.Checked = True Then
-            Radioスラブ条件5.BackColor = System.Drawing.Color.FromArgb((CType(192, Integer)), (CType(255, Integer)), (CType(255, Integer)))
+            Radioスラブ条件5.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
             スラブ計算条件 = 4
             Labelスラブ断面支持.Text = ma.ml.ΥΕ()
             ' For condition 5, the Mx1 coefficient is cleared and hidden in both states. The
@@ -147,7 +147,7 @@ Partial Public Class betakiso
                 Labelスラブ断面短Wx.Visible = False
             End If
         ElseIf Radioスラブ条件6.Checked = True Then
-            Radioスラブ条件6.BackColor = System.Drawing.Color.FromArgb((CType(192, Integer)), (CType(255, Integer)), (CType(255, Integer)))
+            Radioスラブ条件6.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
             スラブ計算条件 = 5
             Labelスラブ断面支持.Text = ma.ml.ΥΖ()
             ' For condition 6, the My1 coefficient is cleared and hidden in both states. The

@@ -125,14 +125,14 @@ Partial Public Class betakiso
                         Exit Sub
                     End If
 
-                    If (CType(ActiveTabKind, Integer) = 2) Or (CType(ActiveTabKind, Integer) = 3) Or (CType(ActiveTabKind, Integer) = 5) Then
+                    If (ActiveTabKind = 2) Or (ActiveTabKind = 3) Or (ActiveTabKind = 5) Then
 
                         ' Every entry of the list is checked; it holds fewer entries than the
                         ' array has rows.
                         For idx = 0 To List並替.Items.Count - 1
                             ' Val reads only leading digits and gives 0 when there are none. That
                             ' never equals idx + 1, so such an entry counts as a change.
-                            num = Val(Microsoft.VisualBasic.Trim(Microsoft.VisualBasic.Left(List並替.Items.Item(CType(idx, Integer)).ToString, 2)))
+                            num = Val(Microsoft.VisualBasic.Trim(Microsoft.VisualBasic.Left(List並替.Items.Item(idx).ToString, 2)))
                             ' The first mismatch means the order changed, so control goes straight
                             ' to the confirmation.
                             If idx <> num - 1 Then
@@ -141,7 +141,7 @@ Partial Public Class betakiso
                         Next
                     Else
                         For idx = 0 To List並替.Items.Count - 1
-                            num = Val(Microsoft.VisualBasic.Left(List並替.Items.Item(CType(idx, Integer)).ToString, 1))
+                            num = Val(Microsoft.VisualBasic.Left(List並替.Items.Item(idx).ToString, 1))
                             If idx <> num - 1 Then
                                 GoTo zz
                             End If
@@ -161,7 +161,7 @@ zz:
                         ' changes.
                         ma.mh.ベタ基礎登録Chk = True
                         SkipNextSavePrompt = True
-                        If CType(ActiveTabKind, Integer) = 1 Then
+                        If ActiveTabKind = 1 Then
 
                             ' Every listed row is saved to the buffer and blanked in the shared
                             ' array first. This way rows can be refilled from any former listed row
@@ -171,9 +171,9 @@ zz:
 
                                 For copyCol1 = 0 To 29
 
-                                    Print接地圧List(CType(idx, Integer), CType(copyCol1, Integer)) = ""
-                                    Print接地圧List(CType(idx, Integer), CType(copyCol1, Integer)) = ma.mh.Beta接地圧(CType(idx, Integer), CType(copyCol1, Integer))
-                                    ma.mh.Beta接地圧(CType(idx, Integer), CType(copyCol1, Integer)) = ""
+                                    Print接地圧List(idx, copyCol1) = ""
+                                    Print接地圧List(idx, copyCol1) = ma.mh.Beta接地圧(idx, copyCol1)
+                                    ma.mh.Beta接地圧(idx, copyCol1) = ""
 
                                 Next copyCol1
 
@@ -184,11 +184,11 @@ zz:
                                 ' Row idx receives the former row whose number heads list entry
                                 ' idx. For example, an entry reading "2..." at position 0 moves
                                 ' former row 1 into row 0.
-                                srcIdx = Val(Microsoft.VisualBasic.Left(List並替.Items.Item(CType(idx, Integer)).ToString, 1))
+                                srcIdx = Val(Microsoft.VisualBasic.Left(List並替.Items.Item(idx).ToString, 1))
 
                                 For moveCol1 = 0 To 29
 
-                                    ma.mh.Beta接地圧(CType(idx, Integer), CType(moveCol1, Integer)) = Print接地圧List(CType(srcIdx - 1, Integer), CType(moveCol1, Integer))
+                                    ma.mh.Beta接地圧(idx, moveCol1) = Print接地圧List(srcIdx - 1, moveCol1)
 
                                 Next moveCol1
 
@@ -205,14 +205,14 @@ zz:
                             ' reordered row 0, even if button 1 was already checked.
                             Radio接地圧6.Checked = True
                             Radio接地圧1.Checked = True
-                        ElseIf CType(ActiveTabKind, Integer) = 2 Then
+                        ElseIf ActiveTabKind = 2 Then
                             For idx = 0 To List並替.Items.Count - 1                          'Betaスラブ
 
                                 For copyCol2 = 0 To 69
 
-                                    PrintスラブList(CType(idx, Integer), CType(copyCol2, Integer)) = ""
-                                    PrintスラブList(CType(idx, Integer), CType(copyCol2, Integer)) = ma.mh.Betaスラブ(CType(idx, Integer), CType(copyCol2, Integer))
-                                    ma.mh.Betaスラブ(CType(idx, Integer), CType(copyCol2, Integer)) = ""
+                                    PrintスラブList(idx, copyCol2) = ""
+                                    PrintスラブList(idx, copyCol2) = ma.mh.Betaスラブ(idx, copyCol2)
+                                    ma.mh.Betaスラブ(idx, copyCol2) = ""
 
                                 Next copyCol2
 
@@ -220,11 +220,11 @@ zz:
 
                             For idx = 0 To List並替.Items.Count - 1
 
-                                srcIdx = Val(Microsoft.VisualBasic.Trim(Microsoft.VisualBasic.Left(List並替.Items.Item(CType(idx, Integer)).ToString, 2)))
+                                srcIdx = Val(Microsoft.VisualBasic.Trim(Microsoft.VisualBasic.Left(List並替.Items.Item(idx).ToString, 2)))
 
                                 For moveCol2 = 0 To 69
 
-                                    ma.mh.Betaスラブ(CType(idx, Integer), CType(moveCol2, Integer)) = PrintスラブList(CType(srcIdx - 1, Integer), CType(moveCol2, Integer))
+                                    ma.mh.Betaスラブ(idx, moveCol2) = PrintスラブList(srcIdx - 1, moveCol2)
 
                                 Next moveCol2
 
@@ -244,14 +244,14 @@ zz:
                             ' buttons.
                             Radioスラブ断面10.Checked = True
                             Radioスラブ断面1.Checked = True
-                        ElseIf CType(ActiveTabKind, Integer) = 3 Then
+                        ElseIf ActiveTabKind = 3 Then
                             For idx = 0 To List並替.Items.Count - 1                          'Beta基礎梁
 
                                 For copyCol3 = 0 To 89
 
-                                    Print基礎梁List(CType(idx, Integer), CType(copyCol3, Integer)) = ""
-                                    Print基礎梁List(CType(idx, Integer), CType(copyCol3, Integer)) = ma.mh.Beta基礎梁(CType(idx, Integer), CType(copyCol3, Integer))
-                                    ma.mh.Beta基礎梁(CType(idx, Integer), CType(copyCol3, Integer)) = ""
+                                    Print基礎梁List(idx, copyCol3) = ""
+                                    Print基礎梁List(idx, copyCol3) = ma.mh.Beta基礎梁(idx, copyCol3)
+                                    ma.mh.Beta基礎梁(idx, copyCol3) = ""
 
                                 Next copyCol3
 
@@ -259,11 +259,11 @@ zz:
 
                             For idx = 0 To List並替.Items.Count - 1
 
-                                srcIdx = Val(Microsoft.VisualBasic.Trim(Microsoft.VisualBasic.Left(List並替.Items.Item(CType(idx, Integer)).ToString, 2)))
+                                srcIdx = Val(Microsoft.VisualBasic.Trim(Microsoft.VisualBasic.Left(List並替.Items.Item(idx).ToString, 2)))
 
                                 For moveCol3 = 0 To 89
 
-                                    ma.mh.Beta基礎梁(CType(idx, Integer), CType(moveCol3, Integer)) = Print基礎梁List(CType(srcIdx - 1, Integer), CType(moveCol3, Integer))
+                                    ma.mh.Beta基礎梁(idx, moveCol3) = Print基礎梁List(srcIdx - 1, moveCol3)
 
                                 Next moveCol3
 
@@ -285,22 +285,22 @@ zz:
                             Radio基礎梁符号10.Checked = True
                             Radio基礎梁符号1.Checked = True
 
-                        ElseIf CType(ActiveTabKind, Integer) = 5 Then
+                        ElseIf ActiveTabKind = 5 Then
 
                             For idx = 0 To List並替.Items.Count - 1                             'Beta人通口
                                 For copyCol5 = 0 To 69
-                                    Print人通口List(CType(idx, Integer), CType(copyCol5, Integer)) = ""
-                                    Print人通口List(CType(idx, Integer), CType(copyCol5, Integer)) = ma.mh.Beta人通口(CType(idx, Integer), CType(copyCol5, Integer))
-                                    ma.mh.Beta人通口(CType(idx, Integer), CType(copyCol5, Integer)) = ""
+                                    Print人通口List(idx, copyCol5) = ""
+                                    Print人通口List(idx, copyCol5) = ma.mh.Beta人通口(idx, copyCol5)
+                                    ma.mh.Beta人通口(idx, copyCol5) = ""
                                 Next copyCol5
 
                             Next idx
 
                             For idx = 0 To List並替.Items.Count - 1
 
-                                srcIdx = Val(Microsoft.VisualBasic.Trim(Microsoft.VisualBasic.Left(List並替.Items.Item(CType(idx, Integer)).ToString, 2)))
+                                srcIdx = Val(Microsoft.VisualBasic.Trim(Microsoft.VisualBasic.Left(List並替.Items.Item(idx).ToString, 2)))
                                 For moveCol5 = 0 To 69
-                                    ma.mh.Beta人通口(CType(idx, Integer), CType(moveCol5, Integer)) = Print人通口List(CType(srcIdx - 1, Integer), CType(moveCol5, Integer))
+                                    ma.mh.Beta人通口(idx, moveCol5) = Print人通口List(srcIdx - 1, moveCol5)
 
                                 Next moveCol5
 
@@ -350,7 +350,7 @@ zz:
 
                     ' A source row equal to the target row is refused, because the copy would
                     ' change nothing.
-                    If CType(ActiveTabKind, Integer) = 1 Then
+                    If ActiveTabKind = 1 Then
 
                         If List並替.SelectedIndex = 接地圧Row Then
                             MessageBox.Show(ma.ml.Τю, ma.ml.ғ, MessageBoxButtons.OK, MessageBoxIcon.Information, _
@@ -358,7 +358,7 @@ zz:
                             Exit Sub
                         End If
 
-                    ElseIf CType(ActiveTabKind, Integer) = 2 Then
+                    ElseIf ActiveTabKind = 2 Then
 
                         If List並替.SelectedIndex = スラブRow Then
                             MessageBox.Show(ma.ml.Τю, ma.ml.ғ, MessageBoxButtons.OK, MessageBoxIcon.Information, _
@@ -366,7 +366,7 @@ zz:
                             Exit Sub
                         End If
 
-                    ElseIf CType(ActiveTabKind, Integer) = 3 Then
+                    ElseIf ActiveTabKind = 3 Then
 
                         If List並替.SelectedIndex = 基礎梁Row Then
                             MessageBox.Show(ma.ml.Τю, ma.ml.ғ, MessageBoxButtons.OK, MessageBoxIcon.Information, _
@@ -387,7 +387,7 @@ zz:
                         SkipNextSavePrompt = True
 
 
-                        If CType(ActiveTabKind, Integer) = 1 Then
+                        If ActiveTabKind = 1 Then
 
                             ' The list position is used directly as the row index, so in this mode
                             ' the list must be in row order.
@@ -397,7 +397,7 @@ zz:
 
                                 ' Only the target row changes. The source row and all other rows
                                 ' stay as they were.
-                                ma.mh.Beta接地圧(CType(接地圧Row, Integer), CType(col1, Integer)) = ma.mh.Beta接地圧(CType(srcIdx, Integer), CType(col1, Integer))
+                                ma.mh.Beta接地圧(接地圧Row, col1) = ma.mh.Beta接地圧(srcIdx, col1)
 
                             Next col1
 
@@ -439,7 +439,7 @@ zz:
 
                             For col2 = 0 To 69
 
-                                ma.mh.Betaスラブ(CType(スラブRow, Integer), CType(col2, Integer)) = ma.mh.Betaスラブ(CType(srcIdx, Integer), CType(col2, Integer))
+                                ma.mh.Betaスラブ(スラブRow, col2) = ma.mh.Betaスラブ(srcIdx, col2)
 
                             Next col2
 
@@ -496,7 +496,7 @@ zz:
 
                             For col3 = 0 To 89
 
-                                ma.mh.Beta基礎梁(CType(基礎梁Row, Integer), CType(col3, Integer)) = ma.mh.Beta基礎梁(CType(srcIdx, Integer), CType(col3, Integer))
+                                ma.mh.Beta基礎梁(基礎梁Row, col3) = ma.mh.Beta基礎梁(srcIdx, col3)
 
                             Next col3
 
@@ -555,7 +555,7 @@ zz:
                             srcIdx = List並替.SelectedIndex
 
                             For col5 = 0 To 69
-                                ma.mh.Beta人通口(CType(人通口Row, Integer), CType(col5, Integer)) = ma.mh.Beta人通口(CType(srcIdx, Integer), CType(col5, Integer))
+                                ma.mh.Beta人通口(人通口Row, col5) = ma.mh.Beta人通口(srcIdx, col5)
                             Next col5
 
                             ' Same forced reload as for the ground pressure buttons.

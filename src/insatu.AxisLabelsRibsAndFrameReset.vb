@@ -17,7 +17,7 @@ Partial Public Class insatu
 
         Dim myBrush3 As New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim f_size As Single
-        f_size = CSng(9)
+        f_size = 9
         Dim drawFont As New System.Drawing.Font(mh.InsatuFont, f_size, System.Drawing.FontStyle.Regular)
         Dim baseFont As Font
         Dim i As Integer

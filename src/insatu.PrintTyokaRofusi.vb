@@ -15,7 +15,7 @@ Partial Public Class insatu
         Dim P2 As New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim VFontH As Single
 
-        VFontH = CSng(9)
+        VFontH = 9
         Dim MojiPrint As New Font(InsatuFont, VFontH, FontStyle.Regular)
         '図面タイトル
         Dim PTITLE(2) As Point
@@ -34,7 +34,7 @@ Partial Public Class insatu
         Dim olY(1) As Object
 
 
-        VFontH = CSng(12)
+        VFontH = 12
         MojiPrint.Dispose()
         MojiPrint = New Font(InsatuFont, VFontH, FontStyle.Regular)
         'タイトル印刷
@@ -53,7 +53,7 @@ Partial Public Class insatu
         MojiY = PTop + 2
         g.DrawString(Wkx1, MojiPrint, Brushes.Black, MojiX, MojiY)
 
-        VFontH = CSng(9)
+        VFontH = 9
         MojiPrint.Dispose()
         MojiPrint = New Font(InsatuFont, VFontH, FontStyle.Regular)
         P1.Width = 0.2

@@ -381,7 +381,7 @@ Partial Public Class insatu
                 End If
 
                 ' The row needs both a matching CadData row and a positive TaiyoPmenseki.
-                If p = True And mh.TaiyoPmenseki > CSng(0) Then
+                If p = True And mh.TaiyoPmenseki > 0 Then
                     LineY += 5
 
                     Me.txt1 = ml.ΛҸ
@@ -573,7 +573,7 @@ Partial Public Class insatu
                     '>>2013/01/06>>
                 End If
 
-                If p = True And mh.TaiyoPmenseki > CSng(0) Then
+                If p = True And mh.TaiyoPmenseki > 0 Then
 
                     Me.txt1 = ml.ΛҸ
                     os = g.MeasureString(Me.txt1, fnt, 1000, drawFormat)

@@ -570,7 +570,7 @@ Partial Public Class maincad
 
         ' je always holds column 6 as read. jf holds the value actually used, and both are shown
         ' side by side.
-        je = CSng(Val(mh.KabeYoso(jd, 6)))
+        je = Val(mh.KabeYoso(jd, 6))
 
         ' An empty or non-numeric column 6 reads as 0. No lines are added and the width is left
         ' unchanged, though the empty list is still shown.
@@ -583,22 +583,22 @@ Partial Public Class maincad
                 ' With column 9 equal to 1, the larger of columns 6 and 13 is used. Column 6 = 7
                 ' with column 13 = 8 gives 8, while 7 with 5 gives 7.
                 If Val(mh.KabeYoso(jd, 9)) = 1 And Val(mh.KabeYoso(jd, 6)) < Val(mh.KabeYoso(jd, 13)) Then
-                    jf = CSng(Val(mh.KabeYoso(jd, 13)))
+                    jf = Val(mh.KabeYoso(jd, 13))
                 Else
-                    jf = CSng(Val(mh.KabeYoso(jd, 6)))
+                    jf = Val(mh.KabeYoso(jd, 6))
                 End If
 
             ElseIf mh.TokusyuKabeNkeisanChk = True And Val(mh.KabeYoso(jd, 8)) > 5 And Val(mh.KabeYoso(jd, 9)) = 0 Then '９行目の詳細判定追加
                 ' Column 8 replaces column 6 only when the special-wall flag is on, column 8
                 ' exceeds 5 and column 9 is 0. For example, column 6 = 3 with column 8 = 6 gives
                 ' 6.
-                jf = CSng(Val(mh.KabeYoso(jd, 8)))
+                jf = Val(mh.KabeYoso(jd, 8))
             ElseIf Val(mh.KabeYoso(jd, 9)) = 1 And Val(mh.KabeYoso(jd, 6)) < Val(mh.KabeYoso(jd, 13)) Then
                 ' The same larger-of-6-and-13 rule applies when neither earlier condition holds.
                 ' Column 6 = 4 with column 13 = 6 gives 6.
-                jf = CSng(Val(mh.KabeYoso(jd, 13)))
+                jf = Val(mh.KabeYoso(jd, 13))
             Else
-                jf = CSng(Val(mh.KabeYoso(jd, 6)))
+                jf = Val(mh.KabeYoso(jd, 6))
             End If
 
             ' Both values use the format pattern held in ml.kfa.

@@ -400,9 +400,9 @@ Partial Public Class maincad
         ' FillingWallSpecFields is True only while the fields are being filled from KabeYoso. It is cleared before
         ' the panel is shown.
         FillingWallSpecFields = True
-        Text壁仕要素１.Text = CType(KabeYoso(TokusyuKabeIndex, 0), String)
-        Text壁仕要素２.Text = CType(KabeYoso(TokusyuKabeIndex, 1), String)
-        Text壁仕要素３.Text = CType(KabeYoso(TokusyuKabeIndex, 2), String)
+        Text壁仕要素１.Text = KabeYoso(TokusyuKabeIndex, 0)
+        Text壁仕要素２.Text = KabeYoso(TokusyuKabeIndex, 1)
+        Text壁仕要素３.Text = KabeYoso(TokusyuKabeIndex, 2)
         ' Factors are written only when greater than zero, so a zero factor shows as an empty
         ' field, not 0.
         If KabeYoso(TokusyuKabeIndex, 3) > 0 Then

@@ -200,7 +200,7 @@ Partial Public Class maincad
         ' chosen grade.
         mh.WTaiSinTokyu = 1
         mh.TaiSinTokyu = 1
-        Radio耐震等級１.BackColor = Color.FromArgb((CType((192), Byte)), (CType((255), Byte)), (CType((255), Byte)))
+        Radio耐震等級１.BackColor = Color.FromArgb(192, 255, 255)
         Radio耐震等級２.BackColor = Color.FromKnownColor(KnownColor.Control)
         Radio耐震等級３.BackColor = Color.FromKnownColor(KnownColor.Control)
         Group耐震壁量係数.Enabled = False
@@ -233,7 +233,7 @@ Partial Public Class maincad
         mh.WTaiSinTokyu = 2
         mh.TaiSinTokyu = 2
         Radio耐震等級１.BackColor = Color.FromKnownColor(KnownColor.Control)
-        Radio耐震等級２.BackColor = Color.FromArgb((CType((192), Byte)), (CType((255), Byte)), (CType((255), Byte)))
+        Radio耐震等級２.BackColor = Color.FromArgb(192, 255, 255)
         Radio耐震等級３.BackColor = Color.FromKnownColor(KnownColor.Control)
         If mh.Kaidate = 0 Then
             Label性能耐震２階.Visible = False
@@ -293,7 +293,7 @@ Partial Public Class maincad
         mh.TaiSinTokyu = 3
         Radio耐震等級１.BackColor = Color.FromKnownColor(KnownColor.Control)
         Radio耐震等級２.BackColor = Color.FromKnownColor(KnownColor.Control)
-        Radio耐震等級３.BackColor = Color.FromArgb((CType((192), Byte)), (CType((255), Byte)), (CType((255), Byte)))
+        Radio耐震等級３.BackColor = Color.FromArgb(192, 255, 255)
         If mh.Kaidate = 0 Then
             Label性能耐震２階.Visible = False
             Label性能屋根壁量２階.Visible = False
@@ -388,7 +388,7 @@ Partial Public Class maincad
         Label風圧力係数１階.Text = ""
         mh.TaiHuatuKeisu1 = 0
         mh.TaiHuatuKeisu2 = 0
-        Radio耐風等級１.BackColor = Color.FromArgb((CType((192), Byte)), (CType((255), Byte)), (CType((255), Byte)))
+        Radio耐風等級１.BackColor = Color.FromArgb(192, 255, 255)
         Radio耐風等級２.BackColor = Color.FromKnownColor(KnownColor.Control)
         Group耐風基準風速.Enabled = False
         Group耐風壁量係数.Enabled = False
@@ -415,7 +415,7 @@ Partial Public Class maincad
     Private Sub SetTaiHuTokyu2()
         mh.WTaiHuTokyu = 2
         Radio耐風等級１.BackColor = Color.FromKnownColor(KnownColor.Control)
-        Radio耐風等級２.BackColor = Color.FromArgb((CType((192), Byte)), (CType((255), Byte)), (CType((255), Byte)))
+        Radio耐風等級２.BackColor = Color.FromArgb(192, 255, 255)
         Group耐風基準風速.Enabled = True
         Group耐風壁量係数.Enabled = True
         Group風圧力係数.Enabled = True
@@ -451,31 +451,31 @@ Partial Public Class maincad
         ' Only the checked speed is highlighted. Backgrounds of unchecked speeds are left as they
         ' were.
         If Radio耐風基準30.Checked = True Then
-            Radio耐風基準30.BackColor = Color.FromArgb((CType((192), Byte)), (CType((255), Byte)), (CType((255), Byte)))
+            Radio耐風基準30.BackColor = Color.FromArgb(192, 255, 255)
         End If
         If Radio耐風基準32.Checked = True Then
-            Radio耐風基準32.BackColor = Color.FromArgb((CType((192), Byte)), (CType((255), Byte)), (CType((255), Byte)))
+            Radio耐風基準32.BackColor = Color.FromArgb(192, 255, 255)
         End If
         If Radio耐風基準34.Checked = True Then
-            Radio耐風基準34.BackColor = Color.FromArgb((CType((192), Byte)), (CType((255), Byte)), (CType((255), Byte)))
+            Radio耐風基準34.BackColor = Color.FromArgb(192, 255, 255)
         End If
         If Radio耐風基準36.Checked = True Then
-            Radio耐風基準36.BackColor = Color.FromArgb((CType((192), Byte)), (CType((255), Byte)), (CType((255), Byte)))
+            Radio耐風基準36.BackColor = Color.FromArgb(192, 255, 255)
         End If
         If Radio耐風基準38.Checked = True Then
-            Radio耐風基準38.BackColor = Color.FromArgb((CType((192), Byte)), (CType((255), Byte)), (CType((255), Byte)))
+            Radio耐風基準38.BackColor = Color.FromArgb(192, 255, 255)
         End If
         If Radio耐風基準40.Checked = True Then
-            Radio耐風基準40.BackColor = Color.FromArgb((CType((192), Byte)), (CType((255), Byte)), (CType((255), Byte)))
+            Radio耐風基準40.BackColor = Color.FromArgb(192, 255, 255)
         End If
         If Radio耐風基準42.Checked = True Then
-            Radio耐風基準42.BackColor = Color.FromArgb((CType((192), Byte)), (CType((255), Byte)), (CType((255), Byte)))
+            Radio耐風基準42.BackColor = Color.FromArgb(192, 255, 255)
         End If
         If Radio耐風基準44.Checked = True Then
-            Radio耐風基準44.BackColor = Color.FromArgb((CType((192), Byte)), (CType((255), Byte)), (CType((255), Byte)))
+            Radio耐風基準44.BackColor = Color.FromArgb(192, 255, 255)
         End If
         If Radio耐風基準46.Checked = True Then
-            Radio耐風基準46.BackColor = Color.FromArgb((CType((192), Byte)), (CType((255), Byte)), (CType((255), Byte)))
+            Radio耐風基準46.BackColor = Color.FromArgb(192, 255, 255)
         End If
         Group準耐力壁等.Visible = True
         Group特殊床倍率.Visible = True
