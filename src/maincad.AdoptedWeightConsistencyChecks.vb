@@ -136,7 +136,7 @@ Label_Jump_1:
         End If
     End Sub
 
-    Private Sub CheckSyokeiJuryoBeforeCalc()
+    Private Sub CheckSoJuryoLabelsBeforeCalc()
         Dim ix2 As Integer
         ix2 = 0
 
@@ -283,7 +283,7 @@ Label_Jump_5:
     ''' Checks that the floor areas Af entered in the breakdown match the storey labels. Any Kaidate
     ''' other than 0 or 1 is not checked.
     ''' </summary>
-    Private Sub CheckUchiwakeAfMatchesKaidate()
+    Private Sub CheckUchiwakeAfMatchesSoAf()
 
         Dim dKanyuRyoritsu As Single = 0
         Dim zkanAf As Single = 0

@@ -99,7 +99,7 @@ Partial Public Class maincad
 
 
                         ' The first matching line sets the zone's bounding box and later lines
-                        ' only widen it. SelectFloorsInRectangle stays 0 when no line matches, so that zone gets no
+                        ' only widen it. TJK stays 0 when no line matches, so that zone gets no
                         ' label.
                         If CBool(TJK = 0) Then
 

@@ -586,7 +586,7 @@ Partial Public Class maincad
                     ' The weight is computed and split onto each floor before any wall calculation
                     ' reads it.
                     If mh.Hoho1JurypChk = True Then
-                        Call CheckSyokeiJuryoBeforeCalc() '計算前に重量計算する
+                        Call CheckSoJuryoLabelsBeforeCalc() '計算前に重量計算する
                         Call Button必要壁量計算_Click(Button必要壁量計算, EventArgs.Empty)   '各床に分配する
                     End If
 
@@ -1609,11 +1609,11 @@ Partial Public Class maincad
 
     ''' <summary>
     ''' Runs the input checks made before a wall calculation: the Af floor areas against the
-    ''' storey labels (CheckUchiwakeAfMatchesKaidate), then the roof class against the roof finish (CheckYaneClassMatchesSiage). Each only
+    ''' storey labels (CheckUchiwakeAfMatchesSoAf), then the roof class against the roof finish (CheckYaneClassMatchesSiage). Each only
     ''' warns, so the calculation goes on either way.
     ''' </summary>
     Private Sub CheckAfAndRoofInputs()
-        CheckUchiwakeAfMatchesKaidate()
+        CheckUchiwakeAfMatchesSoAf()
         CheckYaneClassMatchesSiage()
     End Sub
 

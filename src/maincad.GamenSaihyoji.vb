@@ -561,7 +561,7 @@ L1:
         ElseIf mh.WorkSentakuSyile = 8 Then
             '床倍率半面
             If 床剛性範囲下地塗ToolStripMenuItem.Checked = True Then
-                DrawYukaFuseZu()
+                FillYukaGoseiZones()
             End If
             DrawYukaOutlinesOnMainBord()
             DrawJogaiKeijoWhite()
@@ -638,7 +638,7 @@ L1:
         ElseIf mh.WorkSentakuSyile = 11 Then
 
             If 床剛性範囲下地塗ToolStripMenuItem.Checked = True Then
-                DrawYukaFuseZu()
+                FillYukaGoseiZones()
             End If
             DrawYukaOutlinesOnMainBord()
             DrawJogaiKeijoWhite()
@@ -660,7 +660,7 @@ L1:
             DrawHiutiBraces()
             DrawYukaGoseiZones()
             If irl > 0 Then
-                DrawYukaKukakuForRoofMode()
+                DrawYukaKukakuForYukaGoseiInput()
             End If
         ElseIf mh.WorkSentakuSyile = 12 Then
             tnx()

@@ -446,7 +446,7 @@ TaiyoGoto:
 
 TaiyoSkip:
         If mh.Hoho1JurypChk = True Then
-            CheckSyokeiJuryoBeforeCalc()
+            CheckSoJuryoLabelsBeforeCalc()
             Button必要壁量計算_Click(Button必要壁量計算, EventArgs.Empty)
         End If
 

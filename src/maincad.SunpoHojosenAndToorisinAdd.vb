@@ -277,7 +277,7 @@ Partial Public Class maincad
         ihhm.Dispose()
         inhm.Dispose()
     End Sub
-    Private Sub CreateOffsetLine()
+    Private Sub CalcOffsetLineEnds()
         Dim wsgn As Double
         Dim wsla As Double
         Dim wslb As Double

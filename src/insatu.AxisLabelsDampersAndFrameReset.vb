@@ -158,7 +158,7 @@ Partial Public Class insatu
 
     End Sub
     ''' <summary>
-    ''' Draws rib markers only for rows of type 200 in the current section DanmenNo. Codes 0–3 give
+    ''' Draws damper markers only for rows of type 200 in the current section DanmenNo. Codes 0–3 give
     ''' a white (hollow-looking) fill and 4–7 a black fill. Codes 0/4, 1/5, 2/6 and 3/7 point the
     ''' base toward +Y, +X, −Y and −X. Other codes draw nothing.
     ''' </summary>

@@ -2,7 +2,7 @@ Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
     Dim CanvasGraphics As Graphics
-    Private Sub DrawYukaKukakuForRoofMode()
+    Private Sub DrawYukaKukakuForYukaGoseiInput()
 
         Dim jms(4) As Integer
         Dim myFont As System.Drawing.Font

@@ -7,7 +7,7 @@ Partial Public Class maincad
     '-------------------------------------
     '   床伏図の描画
     '-------------------------------------
-    Private Sub DrawYukaFuseZu()
+    Private Sub FillYukaGoseiZones()
         ' Draws every floor area of the current storey as a filled polygon with an outline. The
         ' corners of each area are collected from CadData rows, then drawn through CanvasGraphics. An area
         ' with fewer than 3 corners or more than 30 is not drawn.
