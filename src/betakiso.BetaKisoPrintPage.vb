@@ -1854,7 +1854,7 @@ Label1:
             Case 1017
                 DrawBetaKisoPage(g)
             Case 1018
-                Radio水平建物形式1_CheckedChanged(g)
+                Draw基礎梁PrintPage(g)
         End Select
     End Sub
 

@@ -24,7 +24,7 @@ Partial Public Class betakiso
     ''' Sub are reached only by GoTo and jump back according to xCnt. Each label and its return jump
     ''' must stay paired.
     ''' </summary>
-    Private Sub Radio水平建物形式1_CheckedChanged(ByVal グラフィック As System.Drawing.Graphics)
+    Private Sub Draw基礎梁PrintPage(ByVal グラフィック As System.Drawing.Graphics)
         Dim 透かし文字 As String
         Dim ベタ基礎頁 As Integer
         Dim フォント As Font
