@@ -30,7 +30,7 @@ Partial Public Class maincad
     ''' </summary>
     Private Sub Text設計郵便_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text設計郵便.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (e.KeyChar = Chr(13)) Then
+        If (e.KeyChar = ControlChars.Cr) Then
             Text設計住所１.Focus()
             ' Marking the key handled keeps the carriage return out of the field after focus has
             ' moved.
@@ -54,7 +54,7 @@ Partial Public Class maincad
     End Sub
     Private Sub Text設計住所１_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text設計住所１.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (e.KeyChar = Chr(13)) Then
+        If (e.KeyChar = ControlChars.Cr) Then
             Text設計住所２.Focus()
             e.Handled = True
         End If
@@ -76,7 +76,7 @@ Partial Public Class maincad
     End Sub
     Private Sub Text設計住所２_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text設計住所２.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (e.KeyChar = Chr(13)) Then
+        If (e.KeyChar = ControlChars.Cr) Then
             Text設計事登録.Focus()
             e.Handled = True
         End If
@@ -98,7 +98,7 @@ Partial Public Class maincad
     End Sub
     Private Sub Text設計事登録_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text設計事登録.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (e.KeyChar = Chr(13)) Then
+        If (e.KeyChar = ControlChars.Cr) Then
             Text設計事名１.Focus()
             e.Handled = True
         End If
@@ -120,7 +120,7 @@ Partial Public Class maincad
     End Sub
     Private Sub Text設計事名１_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text設計事名１.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (e.KeyChar = Chr(13)) Then
+        If (e.KeyChar = ControlChars.Cr) Then
             Text設計事名２.Focus()
             e.Handled = True
         End If
@@ -142,7 +142,7 @@ Partial Public Class maincad
     End Sub
     Private Sub Text設計事名２_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text設計事名２.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (e.KeyChar = Chr(13)) Then
+        If (e.KeyChar = ControlChars.Cr) Then
             Text設計資格.Focus()
             e.Handled = True
         End If
@@ -164,7 +164,7 @@ Partial Public Class maincad
     End Sub
     Private Sub Text設計資格_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text設計資格.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (e.KeyChar = Chr(13)) Then
+        If (e.KeyChar = ControlChars.Cr) Then
             Text設計氏名.Focus()
             e.Handled = True
         End If
@@ -186,7 +186,7 @@ Partial Public Class maincad
     End Sub
     Private Sub Text設計氏名_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text設計氏名.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (e.KeyChar = Chr(13)) Then
+        If (e.KeyChar = ControlChars.Cr) Then
             Text設計電話.Focus()
             e.Handled = True
         End If
@@ -209,7 +209,7 @@ Partial Public Class maincad
     End Sub
     Private Sub Text設計電話_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text設計電話.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (e.KeyChar = Chr(13)) Then
+        If (e.KeyChar = ControlChars.Cr) Then
             ' Enter from the last designer field wraps back to 郵便, so Enter never leaves the
             ' designer group.
             Text設計郵便.Focus()
@@ -240,7 +240,7 @@ Partial Public Class maincad
     ''' </summary>
     Private Sub 制震項目１_KeyPress(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyPressEventArgs)
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (jb.KeyChar = Chr(13)) Then
+        If (jb.KeyChar = ControlChars.Cr) Then
             Text制震壁量１.Focus()
             jb.Handled = True
         End If
@@ -266,7 +266,7 @@ Partial Public Class maincad
     End Sub
     Private Sub 制震項目２_KeyPress(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyPressEventArgs)
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (jb.KeyChar = Chr(13)) Then
+        If (jb.KeyChar = ControlChars.Cr) Then
             Text制震壁量２.Focus()
             jb.Handled = True
         End If
@@ -294,7 +294,7 @@ Partial Public Class maincad
     ''' </summary>
     Private Sub 制震項目３_KeyPress(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyPressEventArgs)
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (jb.KeyChar = Chr(13)) Then
+        If (jb.KeyChar = ControlChars.Cr) Then
             Text制震金具名.Focus()
             jb.Handled = True
         End If
@@ -487,7 +487,7 @@ Partial Public Class maincad
     ''' </summary>
     Private Sub Text床倍率仕様1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text床倍率仕様1.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (e.KeyChar = Chr(13)) Then
+        If (e.KeyChar = ControlChars.Cr) Then
             Text床倍率1.Focus()
             e.Handled = True
         End If
@@ -500,7 +500,7 @@ Partial Public Class maincad
     ''' </summary>
     Private Sub Text床倍率1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text床倍率1.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (e.KeyChar = Chr(13)) Then
+        If (e.KeyChar = ControlChars.Cr) Then
             Text床倍率仕様2.Focus()
             e.Handled = True
         ElseIf (e.KeyChar < ma.ml.kfb()) Or (e.KeyChar > ma.ml.kfc()) Then
@@ -511,14 +511,14 @@ Partial Public Class maincad
     End Sub
     Private Sub Text床倍率仕様2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text床倍率仕様2.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (e.KeyChar = Chr(13)) Then
+        If (e.KeyChar = ControlChars.Cr) Then
             Text床倍率2.Focus()
             e.Handled = True
         End If
     End Sub
     Private Sub Text床倍率2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text床倍率2.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (e.KeyChar = Chr(13)) Then
+        If (e.KeyChar = ControlChars.Cr) Then
             Text床倍率仕様3.Focus()
             e.Handled = True
         ElseIf (e.KeyChar < ma.ml.kfb()) Or (e.KeyChar > ma.ml.kfc()) Then
@@ -529,14 +529,14 @@ Partial Public Class maincad
     End Sub
     Private Sub Text床倍率仕様3_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text床倍率仕様3.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (e.KeyChar = Chr(13)) Then
+        If (e.KeyChar = ControlChars.Cr) Then
             Text床倍率3.Focus()
             e.Handled = True
         End If
     End Sub
     Private Sub Text床倍率3_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text床倍率3.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (e.KeyChar = Chr(13)) Then
+        If (e.KeyChar = ControlChars.Cr) Then
             Text床倍率仕様4.Focus()
             e.Handled = True
         ElseIf (e.KeyChar < ma.ml.kfb()) Or (e.KeyChar > ma.ml.kfc()) Then
@@ -547,14 +547,14 @@ Partial Public Class maincad
     End Sub
     Private Sub Text床倍率仕様4_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text床倍率仕様4.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (e.KeyChar = Chr(13)) Then
+        If (e.KeyChar = ControlChars.Cr) Then
             Text床倍率4.Focus()
             e.Handled = True
         End If
     End Sub
     Private Sub Text床倍率4_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text床倍率4.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (e.KeyChar = Chr(13)) Then
+        If (e.KeyChar = ControlChars.Cr) Then
             Text床倍率仕様5.Focus()
             e.Handled = True
         ElseIf (e.KeyChar < ma.ml.kfb()) Or (e.KeyChar > ma.ml.kfc()) Then
@@ -565,14 +565,14 @@ Partial Public Class maincad
     End Sub
     Private Sub Text床倍率仕様5_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text床倍率仕様5.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (e.KeyChar = Chr(13)) Then
+        If (e.KeyChar = ControlChars.Cr) Then
             Text床倍率5.Focus()
             e.Handled = True
         End If
     End Sub
     Private Sub Text床倍率5_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text床倍率5.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (e.KeyChar = Chr(13)) Then
+        If (e.KeyChar = ControlChars.Cr) Then
             ' Enter on the last rating wraps to the first 仕様 field, closing the row-by-row cycle.
             Text床倍率仕様1.Focus()
             e.Handled = True
@@ -766,7 +766,7 @@ Partial Public Class maincad
     ''' </summary>
     Private Sub Text階高平家_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text階高平家.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (e.KeyChar = Chr(13)) Then
+        If (e.KeyChar = ControlChars.Cr) Then
             Text階高１階.Focus()
             e.Handled = True
         ElseIf (e.KeyChar < ma.ml.kfb()) Or (e.KeyChar > ma.ml.kfc()) Then
@@ -780,7 +780,7 @@ Partial Public Class maincad
     End Sub
     Private Sub Text階高１階_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text階高１階.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (e.KeyChar = Chr(13)) Then
+        If (e.KeyChar = ControlChars.Cr) Then
             Text階高２階.Focus()
             e.Handled = True
         ElseIf (e.KeyChar < ma.ml.kfb()) Or (e.KeyChar > ma.ml.kfc()) Then
@@ -791,7 +791,7 @@ Partial Public Class maincad
     End Sub
     Private Sub Text階高２階_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text階高２階.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (e.KeyChar = Chr(13)) Then
+        If (e.KeyChar = ControlChars.Cr) Then
             ' The last row of the 階高 column hands Enter over to the top of the next column, not
             ' back to 階高平家.
             Text横架平家.Focus()
@@ -804,7 +804,7 @@ Partial Public Class maincad
     End Sub
     Private Sub Text横架平家_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text横架平家.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (e.KeyChar = Chr(13)) Then
+        If (e.KeyChar = ControlChars.Cr) Then
             Text横架１階.Focus()
             e.Handled = True
         ElseIf (e.KeyChar < ma.ml.kfb()) Or (e.KeyChar > ma.ml.kfc()) Then
@@ -815,7 +815,7 @@ Partial Public Class maincad
     End Sub
     Private Sub Text横架１階_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text横架１階.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (e.KeyChar = Chr(13)) Then
+        If (e.KeyChar = ControlChars.Cr) Then
             Text横架２階.Focus()
             e.Handled = True
         ElseIf (e.KeyChar < ma.ml.kfb()) Or (e.KeyChar > ma.ml.kfc()) Then
@@ -826,7 +826,7 @@ Partial Public Class maincad
     End Sub
     Private Sub Text横架２階_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text横架２階.KeyPress
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (e.KeyChar = Chr(13)) Then
+        If (e.KeyChar = ControlChars.Cr) Then
             ' The end of the 横架 column moves on to the top of the 天井 column.
             Text天井平家.Focus()
             e.Handled = True

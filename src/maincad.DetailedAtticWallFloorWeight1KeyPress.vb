@@ -10,7 +10,7 @@ Partial Class maincad
     Private Sub Text小屋裏積載1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text小屋裏積載1.KeyPress
         ' Enter is tested before the filter, so it is always confirmed, even if the four ml values
         ' would reject a carriage return.
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             ' Enter leaves focus on this same box rather than moving on to another control. The
             ' Boolean that Focus returns is ignored.
             Call Text小屋裏積載1.Focus()
@@ -27,7 +27,7 @@ Partial Class maincad
     End Sub
 
     Private Sub Text小屋裏地震時積載1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text小屋裏地震時積載1.KeyPress
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Call Text小屋裏地震時積載1.Focus()
             e.Handled = True
         ElseIf (e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc()) AndAlso (e.KeyChar <> ma.ml.kfd() And e.KeyChar <> ma.ml.kfe()) Then
@@ -36,7 +36,7 @@ Partial Class maincad
     End Sub
 
     Private Sub Text小屋裏面積1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text小屋裏面積1.KeyPress
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Call Text小屋裏面積1.Focus()
             e.Handled = True
         ElseIf (e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc()) AndAlso (e.KeyChar <> ma.ml.kfd() And e.KeyChar <> ma.ml.kfe()) Then
@@ -45,7 +45,7 @@ Partial Class maincad
     End Sub
 
     Private Sub Text小屋裏重量1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text小屋裏重量1.KeyPress
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Call Text小屋裏重量1.Focus()
             e.Handled = True
         ElseIf (e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc()) AndAlso (e.KeyChar <> ma.ml.kfd() And e.KeyChar <> ma.ml.kfe()) Then
@@ -54,7 +54,7 @@ Partial Class maincad
     End Sub
 
     Private Sub Text小屋裏地震時重量1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text小屋裏地震時重量1.KeyPress
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Call Text小屋裏地震時重量1.Focus()
             e.Handled = True
         ElseIf (e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc()) AndAlso (e.KeyChar <> ma.ml.kfd() And e.KeyChar <> ma.ml.kfe()) Then
@@ -68,7 +68,7 @@ Partial Class maincad
     ''' added.
     ''' </summary>
     Private Sub Text外壁仕上重量11_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text外壁仕上重量11.KeyPress
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Call Text外壁仕上重量11.Focus()
             e.Handled = True
         ElseIf (e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc()) AndAlso (e.KeyChar <> ma.ml.kfd() And e.KeyChar <> ma.ml.kfe()) Then
@@ -77,7 +77,7 @@ Partial Class maincad
     End Sub
 
     Private Sub Text外壁仕上重量12_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text外壁仕上重量12.KeyPress
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Call Text外壁仕上重量12.Focus()
             e.Handled = True
         ElseIf (e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc()) AndAlso (e.KeyChar <> ma.ml.kfd() And e.KeyChar <> ma.ml.kfe()) Then
@@ -86,7 +86,7 @@ Partial Class maincad
     End Sub
 
     Private Sub Text外壁仕上重量13_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text外壁仕上重量13.KeyPress
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Call Text外壁仕上重量13.Focus()
             e.Handled = True
         ElseIf (e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc()) AndAlso (e.KeyChar <> ma.ml.kfd() And e.KeyChar <> ma.ml.kfe()) Then
@@ -95,7 +95,7 @@ Partial Class maincad
     End Sub
 
     Private Sub Text外壁仕上重量14_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text外壁仕上重量14.KeyPress
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Call Text外壁仕上重量14.Focus()
             e.Handled = True
         ElseIf (e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc()) AndAlso (e.KeyChar <> ma.ml.kfd() And e.KeyChar <> ma.ml.kfe()) Then
@@ -104,7 +104,7 @@ Partial Class maincad
     End Sub
 
     Private Sub Text外壁仕上重量15_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text外壁仕上重量15.KeyPress
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Call Text外壁仕上重量15.Focus()
             e.Handled = True
         ElseIf (e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc()) AndAlso (e.KeyChar <> ma.ml.kfd() And e.KeyChar <> ma.ml.kfe()) Then
@@ -113,7 +113,7 @@ Partial Class maincad
     End Sub
 
     Private Sub Text外壁長1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text外壁長1.KeyPress
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Call Text外壁長1.Focus()
             e.Handled = True
         ElseIf (e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc()) AndAlso (e.KeyChar <> ma.ml.kfd() And e.KeyChar <> ma.ml.kfe()) Then
@@ -126,7 +126,7 @@ Partial Class maincad
     ''' gets its own set of allowed keys.
     ''' </summary>
     Private Sub Text外壁開口率1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text外壁開口率1.KeyPress
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Call Text外壁開口率1.Focus()
             e.Handled = True
         ElseIf (e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc()) AndAlso (e.KeyChar <> ma.ml.kfd() And e.KeyChar <> ma.ml.kfe()) Then
@@ -135,7 +135,7 @@ Partial Class maincad
     End Sub
 
     Private Sub Text外壁開口面積1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text外壁開口面積1.KeyPress
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Call Text外壁開口面積1.Focus()
             e.Handled = True
         ElseIf (e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc()) AndAlso (e.KeyChar <> ma.ml.kfd() And e.KeyChar <> ma.ml.kfe()) Then
@@ -144,7 +144,7 @@ Partial Class maincad
     End Sub
 
     Private Sub Text外壁面積1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text外壁面積1.KeyPress
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Call Text外壁面積1.Focus()
             e.Handled = True
         ElseIf (e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc()) AndAlso (e.KeyChar <> ma.ml.kfd() And e.KeyChar <> ma.ml.kfe()) Then
@@ -153,7 +153,7 @@ Partial Class maincad
     End Sub
 
     Private Sub Text外壁重量1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text外壁重量1.KeyPress
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Call Text外壁重量1.Focus()
             e.Handled = True
         ElseIf (e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc()) AndAlso (e.KeyChar <> ma.ml.kfd() And e.KeyChar <> ma.ml.kfe()) Then
@@ -166,7 +166,7 @@ Partial Class maincad
     ''' weight boxes, so any value it holds can come from the keyboard.
     ''' </summary>
     Private Sub Text外壁採用重量1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text外壁採用重量1.KeyPress
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Call Text外壁採用重量1.Focus()
             e.Handled = True
         ElseIf (e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc()) AndAlso (e.KeyChar <> ma.ml.kfd() And e.KeyChar <> ma.ml.kfe()) Then
@@ -179,7 +179,7 @@ Partial Class maincad
     ''' follow the same per-box pattern as the outer wall series.
     ''' </summary>
     Private Sub Text内壁仕上重量11_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text内壁仕上重量11.KeyPress
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Call Text内壁仕上重量11.Focus()
             e.Handled = True
         ElseIf (e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc()) AndAlso (e.KeyChar <> ma.ml.kfd() And e.KeyChar <> ma.ml.kfe()) Then
@@ -188,7 +188,7 @@ Partial Class maincad
     End Sub
 
     Private Sub Text内壁仕上重量12_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text内壁仕上重量12.KeyPress
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Call Text内壁仕上重量12.Focus()
             e.Handled = True
         ElseIf (e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc()) AndAlso (e.KeyChar <> ma.ml.kfd() And e.KeyChar <> ma.ml.kfe()) Then
@@ -197,7 +197,7 @@ Partial Class maincad
     End Sub
 
     Private Sub Text内壁仕上重量13_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text内壁仕上重量13.KeyPress
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Call Text内壁仕上重量13.Focus()
             e.Handled = True
         ElseIf (e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc()) AndAlso (e.KeyChar <> ma.ml.kfd() And e.KeyChar <> ma.ml.kfe()) Then
@@ -206,7 +206,7 @@ Partial Class maincad
     End Sub
 
     Private Sub Text内壁長1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text内壁長1.KeyPress
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Call Text内壁長1.Focus()
             e.Handled = True
         ElseIf (e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc()) AndAlso (e.KeyChar <> ma.ml.kfd() And e.KeyChar <> ma.ml.kfe()) Then
@@ -215,7 +215,7 @@ Partial Class maincad
     End Sub
 
     Private Sub Text内壁開口率1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text内壁開口率1.KeyPress
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Call Text内壁開口率1.Focus()
             e.Handled = True
         ElseIf (e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc()) AndAlso (e.KeyChar <> ma.ml.kfd() And e.KeyChar <> ma.ml.kfe()) Then
@@ -224,7 +224,7 @@ Partial Class maincad
     End Sub
 
     Private Sub Text内壁面積1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text内壁面積1.KeyPress
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Call Text内壁面積1.Focus()
             e.Handled = True
         ElseIf (e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc()) AndAlso (e.KeyChar <> ma.ml.kfd() And e.KeyChar <> ma.ml.kfe()) Then
@@ -233,7 +233,7 @@ Partial Class maincad
     End Sub
 
     Private Sub Text内壁重量1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text内壁重量1.KeyPress
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Call Text内壁重量1.Focus()
             e.Handled = True
         ElseIf (e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc()) AndAlso (e.KeyChar <> ma.ml.kfd() And e.KeyChar <> ma.ml.kfe()) Then
@@ -242,7 +242,7 @@ Partial Class maincad
     End Sub
 
     Private Sub Text内壁採用重量1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text内壁採用重量1.KeyPress
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Call Text内壁採用重量1.Focus()
             e.Handled = True
         ElseIf (e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc()) AndAlso (e.KeyChar <> ma.ml.kfd() And e.KeyChar <> ma.ml.kfe()) Then
@@ -255,7 +255,7 @@ Partial Class maincad
     ''' exactly one TextBox, so renaming a box on the form breaks its filter.
     ''' </summary>
     Private Sub Text床仕上重量11_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text床仕上重量11.KeyPress
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Call Text床仕上重量11.Focus()
             e.Handled = True
         ElseIf (e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc()) AndAlso (e.KeyChar <> ma.ml.kfd() And e.KeyChar <> ma.ml.kfe()) Then
@@ -264,7 +264,7 @@ Partial Class maincad
     End Sub
 
     Private Sub Text床仕上重量12_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text床仕上重量12.KeyPress
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Call Text床仕上重量12.Focus()
             e.Handled = True
         ElseIf (e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc()) AndAlso (e.KeyChar <> ma.ml.kfd() And e.KeyChar <> ma.ml.kfe()) Then
@@ -273,7 +273,7 @@ Partial Class maincad
     End Sub
 
     Private Sub Text床仕上重量13_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text床仕上重量13.KeyPress
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Call Text床仕上重量13.Focus()
             e.Handled = True
         ElseIf (e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc()) AndAlso (e.KeyChar <> ma.ml.kfd() And e.KeyChar <> ma.ml.kfe()) Then
@@ -286,7 +286,7 @@ Partial Class maincad
     ''' one handler does not affect the other.
     ''' </summary>
     Private Sub Text小屋裏面積11_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text小屋裏面積11.KeyPress
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Call Text小屋裏面積11.Focus()
             e.Handled = True
         ElseIf (e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc()) AndAlso (e.KeyChar <> ma.ml.kfd() And e.KeyChar <> ma.ml.kfe()) Then

@@ -11,7 +11,7 @@ Partial Public Class maincad
 
         ' Enter arrives in KeyPress as Chr(13). It is tested before the character filter, so how
         ' it is handled does not depend on the values that kfb(), kfc(), kfd() and kfe() return.
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             ' Focus is put back on this same box, so Enter never advances input to another control
             ' from this handler.
             Text小屋裏荷重11.Focus()
@@ -43,7 +43,7 @@ Partial Public Class maincad
         ' Same filter as Text小屋裏荷重11_KeyPress. The handlers share no code, so a change to the
         ' permitted characters or to the Enter behaviour has to be repeated in every handler of
         ' this region. Otherwise the boxes will accept different input.
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text床積載荷重1.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ma.ml.kfb() Or ma.ml.kfc() < e.KeyChar Then
@@ -59,7 +59,7 @@ Partial Public Class maincad
     'handles Text床地震時積載荷重1.KeyPress
     Private Sub Text床地震時積載荷重1_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles Text床地震時積載荷重1.KeyPress
 
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text床地震時積載荷重1.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ma.ml.kfb() Or ma.ml.kfc() < e.KeyChar Then
@@ -75,7 +75,7 @@ Partial Public Class maincad
     'handles Text床面積1.KeyPress
     Private Sub Text床面積1_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles Text床面積1.KeyPress
 
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text床面積1.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ma.ml.kfb() Or ma.ml.kfc() < e.KeyChar Then
@@ -91,7 +91,7 @@ Partial Public Class maincad
     'handles Text床重量1.KeyPress
     Private Sub Text床重量1_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles Text床重量1.KeyPress
 
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text床重量1.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ma.ml.kfb() Or ma.ml.kfc() < e.KeyChar Then
@@ -107,7 +107,7 @@ Partial Public Class maincad
     'handles Text床地震時重量1.KeyPress
     Private Sub Text床地震時重量1_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles Text床地震時重量1.KeyPress
 
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text床地震時重量1.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ma.ml.kfb() Or ma.ml.kfc() < e.KeyChar Then
@@ -123,7 +123,7 @@ Partial Public Class maincad
     'handles Text床採用重量1.KeyPress
     Private Sub Text床採用重量1_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles Text床採用重量1.KeyPress
 
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text床採用重量1.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ma.ml.kfb() Or ma.ml.kfc() < e.KeyChar Then
@@ -139,7 +139,7 @@ Partial Public Class maincad
     'handles Textバル荷重1.KeyPress
     Private Sub Textバル荷重1_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles Textバル荷重1.KeyPress
 
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Textバル荷重1.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ma.ml.kfb() Or ma.ml.kfc() < e.KeyChar Then
@@ -155,7 +155,7 @@ Partial Public Class maincad
     'handles Textバル断熱荷重1.KeyPress
     Private Sub Textバル断熱荷重1_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles Textバル断熱荷重1.KeyPress
 
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Textバル断熱荷重1.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ma.ml.kfb() Or ma.ml.kfc() < e.KeyChar Then
@@ -171,7 +171,7 @@ Partial Public Class maincad
     'handles Textバル積雪荷重1.KeyPress
     Private Sub Textバル積雪荷重1_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles Textバル積雪荷重1.KeyPress
 
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Textバル積雪荷重1.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ma.ml.kfb() Or ma.ml.kfc() < e.KeyChar Then
@@ -187,7 +187,7 @@ Partial Public Class maincad
     'handles Textバル積載1.KeyPress
     Private Sub Textバル積載1_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles Textバル積載1.KeyPress
 
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Textバル積載1.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ma.ml.kfb() Or ma.ml.kfc() < e.KeyChar Then
@@ -203,7 +203,7 @@ Partial Public Class maincad
     'handles Textバル地震時積載1.KeyPress
     Private Sub Textバル地震時積載1_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles Textバル地震時積載1.KeyPress
 
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Textバル地震時積載1.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ma.ml.kfb() Or ma.ml.kfc() < e.KeyChar Then
@@ -219,7 +219,7 @@ Partial Public Class maincad
     'handles Textバル面積1.KeyPress
     Private Sub Textバル面積1_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles Textバル面積1.KeyPress
 
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Textバル面積1.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ma.ml.kfb() Or ma.ml.kfc() < e.KeyChar Then
@@ -235,7 +235,7 @@ Partial Public Class maincad
     'handles Textバル重量1.KeyPress
     Private Sub Textバル重量1_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles Textバル重量1.KeyPress
 
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Textバル重量1.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ma.ml.kfb() Or ma.ml.kfc() < e.KeyChar Then
@@ -251,7 +251,7 @@ Partial Public Class maincad
     'handles Textバル地震時重量1.KeyPress
     Private Sub Textバル地震時重量1_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles Textバル地震時重量1.KeyPress
 
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Textバル地震時重量1.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ma.ml.kfb() Or ma.ml.kfc() < e.KeyChar Then
@@ -267,7 +267,7 @@ Partial Public Class maincad
     'handles Textバル採用重量1.KeyPress
     Private Sub Textバル採用重量1_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles Textバル採用重量1.KeyPress
 
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Textバル採用重量1.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ma.ml.kfb() Or ma.ml.kfc() < e.KeyChar Then
@@ -283,7 +283,7 @@ Partial Public Class maincad
     'handles Text屋根勾配2.KeyPress
     Private Sub Text屋根勾配2_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles Text屋根勾配2.KeyPress
 
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text屋根勾配2.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ma.ml.kfb() Or ma.ml.kfc() < e.KeyChar Then
@@ -299,7 +299,7 @@ Partial Public Class maincad
     'handles Text軒の出2.KeyPress
     Private Sub Text軒の出2_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles Text軒の出2.KeyPress
 
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text軒の出2.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ma.ml.kfb() Or ma.ml.kfc() < e.KeyChar Then
@@ -317,7 +317,7 @@ Partial Public Class maincad
     'handles Text詳細建物長辺長2.KeyPress
     Private Sub Text詳細建物長辺長2_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles Text詳細建物長辺長2.KeyPress
 
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text詳細建物長辺長2.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ma.ml.kfb() Or ma.ml.kfc() < e.KeyChar Then
@@ -333,7 +333,7 @@ Partial Public Class maincad
     'handles Text屋根仕上重量21.KeyPress
     Private Sub Text屋根仕上重量21_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles Text屋根仕上重量21.KeyPress
 
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text屋根仕上重量21.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ma.ml.kfb() Or ma.ml.kfc() < e.KeyChar Then
@@ -349,7 +349,7 @@ Partial Public Class maincad
     'handles Text屋根仕上重量22.KeyPress
     Private Sub Text屋根仕上重量22_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles Text屋根仕上重量22.KeyPress
 
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text屋根仕上重量22.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ma.ml.kfb() Or ma.ml.kfc() < e.KeyChar Then
@@ -365,7 +365,7 @@ Partial Public Class maincad
     'handles Text屋根仕上重量23.KeyPress
     Private Sub Text屋根仕上重量23_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles Text屋根仕上重量23.KeyPress
 
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text屋根仕上重量23.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ma.ml.kfb() Or ma.ml.kfc() < e.KeyChar Then
@@ -380,7 +380,7 @@ Partial Public Class maincad
     '******************************************************************************
     Private Sub Text屋根仕上重量24_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs)
 
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text屋根仕上重量24.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ma.ml.kfb() Or ma.ml.kfc() < e.KeyChar Then
@@ -395,7 +395,7 @@ Partial Public Class maincad
     '******************************************************************************
     Private Sub Text屋根仕上重量25_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs)
 
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text屋根仕上重量25.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ma.ml.kfb() Or ma.ml.kfc() < e.KeyChar Then
@@ -410,7 +410,7 @@ Partial Public Class maincad
     '******************************************************************************
     Private Sub Text屋根積載2_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs)
 
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text屋根積載2.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ma.ml.kfb() Or ma.ml.kfc() < e.KeyChar Then
@@ -425,7 +425,7 @@ Partial Public Class maincad
     '******************************************************************************
     Private Sub Text屋根地震時積載2_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs)
 
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text屋根地震時積載2.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ma.ml.kfb() Or ma.ml.kfc() < e.KeyChar Then
@@ -441,7 +441,7 @@ Partial Public Class maincad
     'handles Text屋根勾配係数2.KeyPress
     Private Sub Text屋根勾配係数2_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles Text屋根勾配係数2.KeyPress
 
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text屋根勾配係数2.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ma.ml.kfb() Or ma.ml.kfc() < e.KeyChar Then

@@ -368,7 +368,7 @@ Partial Public Class maincad
     Private Sub Text太陽Ｐ面積係数1_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles Text太陽Ｐ面積係数1.KeyPress
         ' Enter is let through. Other characters outside ml.kfb to ml.kfc are dropped unless they
         ' equal ml.kfd or ml.kfe.
-        If eventArgs.KeyChar = ChrW(13) Then
+        If eventArgs.KeyChar = ControlChars.Cr Then
             Exit Sub
         ElseIf (eventArgs.KeyChar < ml.kfb) Or (eventArgs.KeyChar > ml.kfc) Then
             If (eventArgs.KeyChar = ml.kfd) Or (eventArgs.KeyChar = ml.kfe) Then
@@ -379,7 +379,7 @@ Partial Public Class maincad
     End Sub
 
     Private Sub Text太陽Ｐ面積係数2_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles Text太陽Ｐ面積係数2.KeyPress
-        If eventArgs.KeyChar = ChrW(13) Then
+        If eventArgs.KeyChar = ControlChars.Cr Then
             Exit Sub
         ElseIf (eventArgs.KeyChar < ml.kfb) Or (eventArgs.KeyChar > ml.kfc) Then
             If (eventArgs.KeyChar = ml.kfd) Or (eventArgs.KeyChar = ml.kfe) Then
@@ -390,7 +390,7 @@ Partial Public Class maincad
     End Sub
 
     Private Sub Text太陽Ｐ面積係数3_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles Text太陽Ｐ面積係数3.KeyPress
-        If eventArgs.KeyChar = ChrW(13) Then
+        If eventArgs.KeyChar = ControlChars.Cr Then
             Exit Sub
         ElseIf (eventArgs.KeyChar < ml.kfb) Or (eventArgs.KeyChar > ml.kfc) Then
             If (eventArgs.KeyChar = ml.kfd) Or (eventArgs.KeyChar = ml.kfe) Then
@@ -401,7 +401,7 @@ Partial Public Class maincad
     End Sub
 
     Private Sub Text建物高h_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles Text建物高h.KeyPress
-        If eventArgs.KeyChar = ChrW(13) Then
+        If eventArgs.KeyChar = ControlChars.Cr Then
             Exit Sub
         ElseIf (eventArgs.KeyChar < ml.kfb) Or (eventArgs.KeyChar > ml.kfc) Then
             If (eventArgs.KeyChar = ml.kfd) Or (eventArgs.KeyChar = ml.kfe) Then

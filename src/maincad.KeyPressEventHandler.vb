@@ -8,7 +8,7 @@ Partial Public Class maincad
     Private Sub Text柱負担２階階高_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text柱負担２階階高.KeyPress
         ' Enter is tested before the character filter, so it is consumed even if the filter would
         ' let it through.
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             ' Focusing the box that already has focus keeps the caret here, so Enter never moves
             ' to the next field.
             Text柱負担２階階高.Focus()
@@ -27,7 +27,7 @@ Partial Public Class maincad
     ''' Same filter as the upper-floor height box: the range plus kfd and kfe.
     ''' </summary>
     Private Sub Text柱負担２階床面積_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text柱負担２階床面積.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text柱負担２階床面積.Focus()
             e.Handled = True
 
@@ -37,7 +37,7 @@ Partial Public Class maincad
     End Sub
 
     Private Sub Text柱負担２階短辺_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text柱負担２階短辺.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text柱負担２階短辺.Focus()
             e.Handled = True
 
@@ -47,7 +47,7 @@ Partial Public Class maincad
     End Sub
 
     Private Sub Text柱負担２階長辺_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text柱負担２階長辺.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text柱負担２階長辺.Focus()
             e.Handled = True
 
@@ -60,7 +60,7 @@ Partial Public Class maincad
     ''' Same Enter handling and the same range-plus-kfd-and-kfe filter.
     ''' </summary>
     Private Sub Text建物軒出_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text建物軒出.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text建物軒出.Focus()
             e.Handled = True
 
@@ -70,7 +70,7 @@ Partial Public Class maincad
     End Sub
 
     Private Sub Text建物屋根勾配_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text建物屋根勾配.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text建物屋根勾配.Focus()
             e.Handled = True
 
@@ -80,7 +80,7 @@ Partial Public Class maincad
     End Sub
 
     Private Sub Text屋根面積割増補正_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text屋根面積割増補正.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text屋根面積割増補正.Focus()
             e.Handled = True
 
@@ -90,7 +90,7 @@ Partial Public Class maincad
     End Sub
 
     Private Sub Text建物最高高軒高_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text建物最高高軒高.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text建物最高高軒高.Focus()
             e.Handled = True
 
@@ -103,7 +103,7 @@ Partial Public Class maincad
     ''' Enter handling is the same, but this box allows only kfd beyond the range.
     ''' </summary>
     Private Sub Text柱負担２階柱小径_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text柱負担２階柱小径.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text柱負担２階柱小径.Focus()
             e.Handled = True
 
@@ -118,7 +118,7 @@ Partial Public Class maincad
     ''' Same reduced filter as the upper-floor column diameter box: the range plus kfd only.
     ''' </summary>
     Private Sub Text柱負担１階柱小径_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text柱負担１階柱小径.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text柱負担１階柱小径.Focus()
             e.Handled = True
 
@@ -131,7 +131,7 @@ Partial Public Class maincad
     ''' Same range-plus-kfd-and-kfe filter as the floor area boxes.
     ''' </summary>
     Private Sub Text柱負担面積_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text柱負担面積.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text柱負担面積.Focus()
             e.Handled = True
 
@@ -141,7 +141,7 @@ Partial Public Class maincad
     End Sub
 
     Private Sub Text詳細柱負担負担面積_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text詳細柱負担負担面積.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text詳細柱負担負担面積.Focus()
             e.Handled = True
 
@@ -151,7 +151,7 @@ Partial Public Class maincad
     End Sub
 
     Private Sub Text詳細柱負担１階床面積_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text詳細柱負担１階床面積.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text詳細柱負担１階床面積.Focus()
             e.Handled = True
 
@@ -161,7 +161,7 @@ Partial Public Class maincad
     End Sub
 
     Private Sub Text詳細柱負担２階床面積_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text詳細柱負担２階床面積.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text詳細柱負担２階床面積.Focus()
             e.Handled = True
 
@@ -174,7 +174,7 @@ Partial Public Class maincad
     ''' Same reduced filter as the other column diameter boxes: kfe is rejected.
     ''' </summary>
     Private Sub Text詳細柱負担２階柱小径_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text詳細柱負担２階柱小径.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text詳細柱負担２階柱小径.Focus()
             e.Handled = True
 
@@ -187,7 +187,7 @@ Partial Public Class maincad
     ''' Same reduced filter: the range plus kfd only.
     ''' </summary>
     Private Sub Text詳細柱負担１階柱小径_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text詳細柱負担１階柱小径.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text詳細柱負担１階柱小径.Focus()
             e.Handled = True
 
@@ -200,7 +200,7 @@ Partial Public Class maincad
     ''' Same range-plus-kfd-and-kfe filter.
     ''' </summary>
     Private Sub Text内訳Af1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text内訳Af1.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text内訳Af1.Focus()
             e.Handled = True
 
@@ -213,7 +213,7 @@ Partial Public Class maincad
     ''' Same range-plus-kfd-and-kfe filter.
     ''' </summary>
     Private Sub Text内訳Af2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text内訳Af2.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text内訳Af2.Focus()
             e.Handled = True
         ElseIf (e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc()) AndAlso (e.KeyChar <> ma.ml.kfd() And e.KeyChar <> ma.ml.kfe()) Then
@@ -225,7 +225,7 @@ Partial Public Class maincad
     ''' This coefficient box uses the reduced filter, like the column diameters, so kfe is rejected.
     ''' </summary>
     Private Sub Text必要壁量係数R層_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text必要壁量係数R層.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text必要壁量係数R層.Focus()
             e.Handled = True
 
@@ -238,7 +238,7 @@ Partial Public Class maincad
     ''' Same reduced filter as the other wall coefficient box.
     ''' </summary>
     Private Sub Text必要壁量係数性能R層_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text必要壁量係数性能R層.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text必要壁量係数性能R層.Focus()
             e.Handled = True
 
@@ -251,7 +251,7 @@ Partial Public Class maincad
     ''' Same range-plus-kfd-and-kfe filter as the building height boxes.
     ''' </summary>
     Private Sub Text建物最高高_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text建物最高高.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text建物最高高.Focus()
             e.Handled = True
 
@@ -261,7 +261,7 @@ Partial Public Class maincad
     End Sub
 
     Private Sub Text建物軒高_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text建物軒高.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text建物軒高.Focus()
             e.Handled = True
 
@@ -274,7 +274,7 @@ Partial Public Class maincad
     ''' The seismic zone coefficient box allows kfe, unlike the wall coefficient boxes.
     ''' </summary>
     Private Sub Text建物地震地域係数_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text建物地震地域係数.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text建物地震地域係数.Focus()
             e.Handled = True
 
@@ -284,7 +284,7 @@ Partial Public Class maincad
     End Sub
 
     Private Sub Text建物地震地域係数性能_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text建物地震地域係数性能.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text建物地震地域係数性能.Focus()
             e.Handled = True
 
@@ -297,7 +297,7 @@ Partial Public Class maincad
     ''' Same reduced filter as the other wall coefficient boxes: kfe is rejected.
     ''' </summary>
     Private Sub Text必要壁量係数2層_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text必要壁量係数2層.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text必要壁量係数2層.Focus()
             e.Handled = True
 
@@ -310,7 +310,7 @@ Partial Public Class maincad
     ''' Same reduced filter as the other wall coefficient boxes.
     ''' </summary>
     Private Sub Text必要壁量係数性能2層_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text必要壁量係数性能2層.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text必要壁量係数性能2層.Focus()
             e.Handled = True
 
@@ -323,7 +323,7 @@ Partial Public Class maincad
     ''' The roof weight boxes use the full filter, with both kfd and kfe allowed.
     ''' </summary>
     Private Sub Text屋根重量R層2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text屋根重量R層2.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text屋根重量R層2.Focus()
             e.Handled = True
 
@@ -333,7 +333,7 @@ Partial Public Class maincad
     End Sub
 
     Private Sub Text屋根重量2層2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text屋根重量2層2.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text屋根重量2層2.Focus()
             e.Handled = True
 
@@ -346,7 +346,7 @@ Partial Public Class maincad
     ''' Same full filter as the roof weight boxes.
     ''' </summary>
     Private Sub Text太陽Ｐ重量2層2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text太陽Ｐ重量2層2.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text太陽Ｐ重量2層2.Focus()
             e.Handled = True
 

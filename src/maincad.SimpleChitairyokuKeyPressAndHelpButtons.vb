@@ -7,7 +7,7 @@ Partial Public Class maincad
     ''' </summary>
     Private Sub Text簡ベタ基礎合計重量_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡ベタ基礎合計重量.KeyPress
         Select Case e.KeyChar
-            Case Chr(13)
+            Case ControlChars.Cr
                 ' Enter keeps focus on the same box instead of moving on. Setting Handled stops
                 ' the Enter character from reaching the text.
                 Text簡ベタ基礎合計重量.Focus()
@@ -24,7 +24,7 @@ Partial Public Class maincad
 
     Private Sub Text簡地耐力床面1_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡地耐力床面1.KeyPress
         Select Case e.KeyChar
-            Case Chr(13)
+            Case ControlChars.Cr
                 Text簡地耐力床面1.Focus()
                 e.Handled = True
             Case Is < ma.ml.kfb, Is > ma.ml.kfc
@@ -36,7 +36,7 @@ Partial Public Class maincad
 
     Private Sub Text簡地耐力床面2_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡地耐力床面2.KeyPress
         Select Case e.KeyChar
-            Case Chr(13)
+            Case ControlChars.Cr
                 Text簡地耐力床面2.Focus()
                 e.Handled = True
             Case Is < ma.ml.kfb, Is > ma.ml.kfc
@@ -48,7 +48,7 @@ Partial Public Class maincad
 
     Private Sub Text簡地耐力重量1_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡地耐力重量1.KeyPress
         Select Case e.KeyChar
-            Case Chr(13)
+            Case ControlChars.Cr
                 Text簡地耐力重量1.Focus()
                 e.Handled = True
             Case Is < ma.ml.kfb, Is > ma.ml.kfc
@@ -60,7 +60,7 @@ Partial Public Class maincad
 
     Private Sub Text簡地耐力重量2_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡地耐力重量2.KeyPress
         Select Case e.KeyChar
-            Case Chr(13)
+            Case ControlChars.Cr
                 Text簡地耐力重量2.Focus()
                 e.Handled = True
             Case Is < ma.ml.kfb, Is > ma.ml.kfc
@@ -72,7 +72,7 @@ Partial Public Class maincad
 
     Private Sub Text簡地耐力重量4_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡地耐力重量4.KeyPress
         Select Case e.KeyChar
-            Case Chr(13)
+            Case ControlChars.Cr
                 Text簡地耐力重量4.Focus()
                 e.Handled = True
             Case Is < ma.ml.kfb, Is > ma.ml.kfc
@@ -84,7 +84,7 @@ Partial Public Class maincad
 
     Private Sub Text簡地耐力重量0_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡地耐力重量0.KeyPress
         Select Case e.KeyChar
-            Case Chr(13)
+            Case ControlChars.Cr
                 Text簡地耐力重量0.Focus()
                 e.Handled = True
             Case Is < ma.ml.kfb, Is > ma.ml.kfc
@@ -96,7 +96,7 @@ Partial Public Class maincad
 
     Private Sub Text簡地耐力重量計_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡地耐力重量計.KeyPress
         Select Case e.KeyChar
-            Case Chr(13)
+            Case ControlChars.Cr
                 Text簡地耐力重量計.Focus()
                 e.Handled = True
             Case Is < ma.ml.kfb, Is > ma.ml.kfc
@@ -108,7 +108,7 @@ Partial Public Class maincad
 
     Private Sub Text簡地耐力上屋平家無_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡地耐力上屋平家無.KeyPress
         Select Case e.KeyChar
-            Case Chr(13)
+            Case ControlChars.Cr
                 Text簡地耐力上屋平家無.Focus()
                 e.Handled = True
             Case Is < ma.ml.kfb, Is > ma.ml.kfc
@@ -120,7 +120,7 @@ Partial Public Class maincad
 
     Private Sub Text簡地耐力上屋その他無_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡地耐力上屋その他無.KeyPress
         Select Case e.KeyChar
-            Case Chr(13)
+            Case ControlChars.Cr
                 Text簡地耐力上屋その他無.Focus()
                 e.Handled = True
             Case Is < ma.ml.kfb, Is > ma.ml.kfc
@@ -132,7 +132,7 @@ Partial Public Class maincad
 
     Private Sub Text簡地耐力上屋平家_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡地耐力上屋平家.KeyPress
         Select Case e.KeyChar
-            Case Chr(13)
+            Case ControlChars.Cr
                 Text簡地耐力上屋平家.Focus()
                 e.Handled = True
             Case Is < ma.ml.kfb, Is > ma.ml.kfc
@@ -144,7 +144,7 @@ Partial Public Class maincad
 
     Private Sub Text簡地耐力上屋その他_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡地耐力上屋その他.KeyPress
         Select Case e.KeyChar
-            Case Chr(13)
+            Case ControlChars.Cr
                 Text簡地耐力上屋その他.Focus()
                 e.Handled = True
             Case Is < ma.ml.kfb, Is > ma.ml.kfc
@@ -156,7 +156,7 @@ Partial Public Class maincad
 
     Private Sub Text簡地耐力平家_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡地耐力平家.KeyPress
         Select Case e.KeyChar
-            Case Chr(13)
+            Case ControlChars.Cr
                 Text簡地耐力平家.Focus()
                 e.Handled = True
             Case Is < ma.ml.kfb, Is > ma.ml.kfc
@@ -168,7 +168,7 @@ Partial Public Class maincad
 
     Private Sub Text簡地耐力その他_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Text簡地耐力その他.KeyPress
         Select Case e.KeyChar
-            Case Chr(13)
+            Case ControlChars.Cr
                 Text簡地耐力その他.Focus()
                 e.Handled = True
             Case Is < ma.ml.kfb, Is > ma.ml.kfc
@@ -184,7 +184,7 @@ Partial Public Class maincad
     ''' </summary>
     Private Sub Text早見２階柱小径_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Text早見２階柱小径.KeyPress
         Select Case e.KeyChar
-            Case Chr(13)
+            Case ControlChars.Cr
                 Text早見２階柱小径.Focus()
                 e.Handled = True
             Case Is < ma.ml.kfb, Is > ma.ml.kfc
@@ -197,7 +197,7 @@ Partial Public Class maincad
 
     Private Sub Text早見１階柱小径_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Text早見１階柱小径.KeyPress
         Select Case e.KeyChar
-            Case Chr(13)
+            Case ControlChars.Cr
                 Text早見１階柱小径.Focus()
                 e.Handled = True
             Case Is < ma.ml.kfb, Is > ma.ml.kfc

@@ -88,7 +88,7 @@ Partial Public Class maincad
     End Sub
 
     Private Sub Text壁仕要素１_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text壁仕要素１.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Me.Text壁仕倍率１.Focus()
             e.Handled = True
         End If
@@ -97,7 +97,7 @@ Partial Public Class maincad
     Private Sub Text壁仕倍率１_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text壁仕倍率１.KeyPress
         ' Enter moves on through the order 要素１, 倍率１, 要素２, 倍率２, 要素３ (or 要素１ when the third row is
         ' disabled), 倍率３, then back to 要素１.
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Me.Text壁仕要素２.Focus()
             ' Keeps the Enter character from reaching the text box.
             e.Handled = True
@@ -133,14 +133,14 @@ Partial Public Class maincad
 
 
     Private Sub Text壁仕要素２_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text壁仕要素２.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Me.Text壁仕倍率２.Focus()
             e.Handled = True
         End If
     End Sub
 
     Private Sub Text壁仕倍率２_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text壁仕倍率２.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             ' Same fallback as the Down key: if the third row is disabled, focus wraps to the
             ' first element field.
             If Text壁仕要素３.Enabled = True Then
@@ -176,14 +176,14 @@ Partial Public Class maincad
 
 
     Private Sub Text壁仕要素３_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text壁仕要素３.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Me.Text壁仕倍率３.Focus()
             e.Handled = True
         End If
     End Sub
 
     Private Sub Text壁仕倍率３_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text壁仕倍率３.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Me.Text壁仕要素１.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ml.kfb() Or _

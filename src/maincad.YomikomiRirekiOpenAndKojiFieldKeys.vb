@@ -613,7 +613,7 @@ closeForm:
     ''' </summary>
     Private Sub Text工事名称_KeyPress(sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text工事名称.KeyPress
 
-        If e.KeyChar = CChar(ChrW(13)) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text提出年月日.Focus()
             e.Handled = True
         End If
@@ -663,7 +663,7 @@ closeForm:
 
     Private Sub Text提出年月日_KeyPress(sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text提出年月日.KeyPress
 
-        If e.KeyChar = CChar(ChrW(13)) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text工事場所.Focus()
             e.Handled = True
         End If
@@ -672,7 +672,7 @@ closeForm:
 
     Private Sub Text工事場所_KeyPress(sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text工事場所.KeyPress
 
-        If e.KeyChar = CChar(ChrW(13)) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text工事名称.Focus()
             e.Handled = True
         End If

@@ -117,7 +117,7 @@ Partial Public Class maincad
 	Private Sub Text属性移動Ｙ_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text属性移動Ｙ.KeyPress, Text属性移動Ｘ.KeyPress, Text属性移動座標Ｙ.KeyPress, Text属性移動座標Ｘ.KeyPress
 		' Enter runs MoveByTypedOffset; any other character outside kfb to kfc that is not kfd, kfe or kfs is
 		' rejected.
-		If e.KeyChar = Chr(13) Then
+		If e.KeyChar = ControlChars.Cr Then
 			e.Handled = True
 			Call MoveByTypedOffset()
 		ElseIf (e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc()) AndAlso (e.KeyChar <> ma.ml.kfd() And e.KeyChar <> ma.ml.kfe() And e.KeyChar <> ma.ml.kfs()) Then

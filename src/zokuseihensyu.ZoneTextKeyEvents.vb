@@ -10,7 +10,7 @@ Partial Public Class zokuseihensyu
 
         ' ChrW(13) is the carriage return that Enter delivers to KeyPress. Marking it handled
         ' keeps it out of the text while focus moves on.
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text区画面積.Focus()
             e.Handled = True
         End If
@@ -22,7 +22,7 @@ Partial Public Class zokuseihensyu
     ''' </summary>
     Private Sub Text区画面積_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Text区画面積.KeyPress
 
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text最短距離１.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc() Then
@@ -36,7 +36,7 @@ Partial Public Class zokuseihensyu
     End Sub
     Private Sub Text最短距離１_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Text最短距離１.KeyPress
 
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text最短距離２.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc() Then
@@ -48,7 +48,7 @@ Partial Public Class zokuseihensyu
     End Sub
     Private Sub Text最短距離２_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Text最短距離２.KeyPress
 
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Textゾーン１補正種類.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc() Then
@@ -64,7 +64,7 @@ Partial Public Class zokuseihensyu
     ''' </summary>
     Private Sub Textゾーン１補正種類_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Textゾーン１補正種類.KeyPress
 
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Textゾーン１補正床倍.Focus()
             e.Handled = True
         End If
@@ -72,7 +72,7 @@ Partial Public Class zokuseihensyu
     End Sub
     Private Sub Textゾーン１補正床倍_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Textゾーン１補正床倍.KeyPress
 
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Textゾーン１補正距離.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc() Then
@@ -84,7 +84,7 @@ Partial Public Class zokuseihensyu
     End Sub
     Private Sub Textゾーン１補正距離_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Textゾーン１補正距離.KeyPress
 
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Textゾーン２補正種類.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc() Then
@@ -96,7 +96,7 @@ Partial Public Class zokuseihensyu
     End Sub
     Private Sub Textゾーン２補正種類_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Textゾーン２補正種類.KeyPress
 
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Textゾーン２補正床倍.Focus()
             e.Handled = True
         End If
@@ -104,7 +104,7 @@ Partial Public Class zokuseihensyu
     End Sub
     Private Sub Textゾーン２補正床倍_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Textゾーン２補正床倍.KeyPress
 
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Textゾーン２補正距離.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc() Then
@@ -120,7 +120,7 @@ Partial Public Class zokuseihensyu
     ''' </summary>
     Private Sub Textゾーン２補正距離_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Textゾーン２補正距離.KeyPress
 
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text区画名称.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc() Then
@@ -599,7 +599,7 @@ Partial Public Class zokuseihensyu
     ''' </summary>
     Private Sub Text合成ゾーン１種類_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Text合成ゾーン１種類.KeyPress
 
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text合成ゾーン１床倍.Focus()
             e.Handled = True
         End If
@@ -611,7 +611,7 @@ Partial Public Class zokuseihensyu
     ''' </summary>
     Private Sub Text合成ゾーン１床倍_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Text合成ゾーン１床倍.KeyPress
 
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text合成ゾーン１距離.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc() Then
@@ -623,7 +623,7 @@ Partial Public Class zokuseihensyu
     End Sub
     Private Sub Text合成ゾーン１距離_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Text合成ゾーン１距離.KeyPress
 
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text合成ゾーン１床量.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc() Then
@@ -639,7 +639,7 @@ Partial Public Class zokuseihensyu
     ''' </summary>
     Private Sub Text合成ゾーン１床量_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Text合成ゾーン１床量.KeyPress
 
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text合成ゾーン２種類.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc() Then
@@ -651,7 +651,7 @@ Partial Public Class zokuseihensyu
     End Sub
     Private Sub Text合成ゾーン２種類_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Text合成ゾーン２種類.KeyPress
 
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text合成ゾーン２床倍.Focus()
             e.Handled = True
         End If
@@ -659,7 +659,7 @@ Partial Public Class zokuseihensyu
     End Sub
     Private Sub Text合成ゾーン２床倍_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Text合成ゾーン２床倍.KeyPress
 
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text合成ゾーン２距離.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc() Then
@@ -671,7 +671,7 @@ Partial Public Class zokuseihensyu
     End Sub
     Private Sub Text合成ゾーン２距離_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Text合成ゾーン２距離.KeyPress
 
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text合成ゾーン２床量.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc() Then
@@ -686,7 +686,7 @@ Partial Public Class zokuseihensyu
     ''' </summary>
     Private Sub Text合成ゾーン２床量_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Text合成ゾーン２床量.KeyPress
 
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text合成ゾーン３種類.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc() Then
@@ -698,7 +698,7 @@ Partial Public Class zokuseihensyu
     End Sub
     Private Sub Text合成ゾーン３種類_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Text合成ゾーン３種類.KeyPress
 
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text合成ゾーン３床倍.Focus()
             e.Handled = True
         End If
@@ -706,7 +706,7 @@ Partial Public Class zokuseihensyu
     End Sub
     Private Sub Text合成ゾーン３床倍_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Text合成ゾーン３床倍.KeyPress
 
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Text合成ゾーン３距離.Focus()
             e.Handled = True
         ElseIf e.KeyChar < ma.ml.kfb() Or e.KeyChar > ma.ml.kfc() Then

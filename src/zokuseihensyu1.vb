@@ -9,7 +9,7 @@ Public Class zokuseihensyu1
     Private Sub zokuseihensyu1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
         ' Enter is swallowed and turned into Tab. Keys typed in child boxes reach this handler
         ' only when KeyPreview is on, which Load sets in modes 3 to 5.
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             e.Handled = True
             SendKeys.Send("{TAB}")
         End If
