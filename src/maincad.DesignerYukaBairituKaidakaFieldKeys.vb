@@ -220,83 +220,83 @@ Partial Public Class maincad
     ''' This handler has no Handles clause, so it runs only where it is attached with AddHandler. Up
     ''' goes to Text制震壁量２ and Down to Text制震壁量１.
     ''' </summary>
-    Private Sub 制震項目１_KeyDown(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyEventArgs)
+    Private Sub 制震項目１_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         '上下キーで項目移動
-        Select Case jb.KeyCode
+        Select Case e.KeyCode
             Case Windows.Forms.Keys.Up '矢印キー（上）
                 Text制震壁量２.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Left
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Right
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Down
                 Text制震壁量１.Focus()
-                jb.Handled = True
+                e.Handled = True
         End Select
     End Sub
     ''' <summary>
     ''' This runs only if attached elsewhere. Enter follows the same target as Down.
     ''' </summary>
-    Private Sub 制震項目１_KeyPress(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub 制震項目１_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (jb.KeyChar = ControlChars.Cr) Then
+        If (e.KeyChar = ControlChars.Cr) Then
             Text制震壁量１.Focus()
-            jb.Handled = True
+            e.Handled = True
         End If
     End Sub
     ''' <summary>
     ''' This runs only if attached elsewhere. Up goes to Text制震金具名 and Down to Text制震壁量２, so Down
     ''' from here and Up from 制震項目１ both land on Text制震壁量２.
     ''' </summary>
-    Private Sub 制震項目２_KeyDown(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyEventArgs)
+    Private Sub 制震項目２_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         '上下キーで項目移動
-        Select Case jb.KeyCode
+        Select Case e.KeyCode
             Case Windows.Forms.Keys.Up '矢印キー（上）
                 Text制震金具名.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Left
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Right
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Down
                 Text制震壁量２.Focus()
-                jb.Handled = True
+                e.Handled = True
         End Select
     End Sub
-    Private Sub 制震項目２_KeyPress(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub 制震項目２_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (jb.KeyChar = ControlChars.Cr) Then
+        If (e.KeyChar = ControlChars.Cr) Then
             Text制震壁量２.Focus()
-            jb.Handled = True
+            e.Handled = True
         End If
     End Sub
     ''' <summary>
     ''' This runs only if attached elsewhere. It sits between Text制震壁量１ above and Text制震金具名 below.
     ''' </summary>
-    Private Sub 制震項目３_KeyDown(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyEventArgs)
+    Private Sub 制震項目３_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         '上下キーで項目移動
-        Select Case jb.KeyCode
+        Select Case e.KeyCode
             Case Windows.Forms.Keys.Up '矢印キー（上）
                 Text制震壁量１.Focus()
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Left
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Right
-                jb.Handled = True
+                e.Handled = True
             Case Windows.Forms.Keys.Down
                 Text制震金具名.Focus()
-                jb.Handled = True
+                e.Handled = True
         End Select
     End Sub
     ''' <summary>
     ''' Enter matches Down and goes to Text制震金具名.
     ''' </summary>
-    Private Sub 制震項目３_KeyPress(ByVal ja As Object, ByVal jb As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub 制震項目３_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
         'IMEの状態に関わらず改行コードが見つかれば、次項目へ移動
-        If (jb.KeyChar = ControlChars.Cr) Then
+        If (e.KeyChar = ControlChars.Cr) Then
             Text制震金具名.Focus()
-            jb.Handled = True
+            e.Handled = True
         End If
     End Sub
     ''' <summary>
