@@ -21,7 +21,7 @@ Public Class FileJobTests
         mh.DXF_HyojiChk = False
         mh.JikuHyoji = 0
         ' Numbers FileNew reads from the settings (storey heights, combined wall codes), as a settings
-        ' file holds them: with the stand-DragInProgress, the file's name and SetDefaultKankyoSettei's defaults are hidden values.
+        ' file holds them: with the stand-ins, the file's name and SetDefaultKankyoSettei's defaults are hidden values.
         mh.KankyoSettei(310) = "2900" : mh.KankyoSettei(311) = "2900" : mh.KankyoSettei(312) = "2900"
         mh.KankyoSettei(340) = "13" : mh.KankyoSettei(342) = "24"
         ' Under Mono, TabPages.Clear (mh.TabPageVisibility.ChangeTabPageVisible) throws while the focus is inside a page.

@@ -9,7 +9,7 @@ Partial Public Class RuleTests
     ' Loaders and locks of the open paths.
 
     ' A project file whose tag is not ml.ooi: LoadProjectFile refuses it and starts a new project. (tgy checks
-    ' the tag too, but with the stand-DragInProgress it reads no file at all: its ml.nko-joined fields fail
+    ' the tag too, but with the stand-ins it reads no file at all: its ml.nko-joined fields fail
     ' for want of a hidden value. tha checks no tag.)
     <Fact>
     Public Sub LoaderRefusesAFileWithAWrongTag()
