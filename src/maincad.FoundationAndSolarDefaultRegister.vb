@@ -20,16 +20,15 @@ Partial Public Class maincad
                            MessageBoxButtons.YesNo, MessageBoxIcon.Question, _
                            MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.No Then Exit Sub
 
-        ' CSng throws on empty or non-numeric text, so any slots assigned before the failing box
-        ' keep their new values and the file is not rewritten.
-        ma.mh.ChitairyokuKankyo(80) = CSng(Textベタ基礎外立厚.Text)
-        ma.mh.ChitairyokuKankyo(81) = CSng(Textベタ基礎外立高.Text)
-        ma.mh.ChitairyokuKankyo(82) = CSng(Textベタ基礎内立厚.Text)
-        ma.mh.ChitairyokuKankyo(83) = CSng(Textベタ基礎内立高.Text)
-        ma.mh.ChitairyokuKankyo(84) = CSng(Textベタ基礎厚.Text)
-        ma.mh.ChitairyokuKankyo(85) = CSng(Textベタ基礎コン重.Text)
-        ma.mh.ChitairyokuKankyo(86) = CSng(Textベタ基礎外立厚下.Text)
-        ma.mh.ChitairyokuKankyo(87) = CSng(Textベタ基礎外立高下.Text)
+        ' Val reads blank or non-numeric text as 0, as the weight calculation reads these boxes.
+        ma.mh.ChitairyokuKankyo(80) = Val(Textベタ基礎外立厚.Text)
+        ma.mh.ChitairyokuKankyo(81) = Val(Textベタ基礎外立高.Text)
+        ma.mh.ChitairyokuKankyo(82) = Val(Textベタ基礎内立厚.Text)
+        ma.mh.ChitairyokuKankyo(83) = Val(Textベタ基礎内立高.Text)
+        ma.mh.ChitairyokuKankyo(84) = Val(Textベタ基礎厚.Text)
+        ma.mh.ChitairyokuKankyo(85) = Val(Textベタ基礎コン重.Text)
+        ma.mh.ChitairyokuKankyo(86) = Val(Textベタ基礎外立厚下.Text)
+        ma.mh.ChitairyokuKankyo(87) = Val(Textベタ基礎外立高下.Text)
 
 
         sdai = ma.mh.KihonFolder & ma.ml.nhb()
@@ -66,13 +65,13 @@ Partial Public Class maincad
                            MessageBoxButtons.YesNo, MessageBoxIcon.Question, _
                            MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.No Then Exit Sub
 
-        ma.mh.ChitairyokuKankyo(90) = CSng(Text布基礎立壁厚.Text)
-        ma.mh.ChitairyokuKankyo(91) = CSng(Text布基礎立壁高1.Text)
-        ma.mh.ChitairyokuKankyo(92) = CSng(Text布基礎立壁高2.Text)
-        ma.mh.ChitairyokuKankyo(93) = CSng(Text布基礎ベース巾.Text)
-        ma.mh.ChitairyokuKankyo(94) = CSng(Text布基礎コン重.Text)
-        ma.mh.ChitairyokuKankyo(95) = CSng(Text布基礎土コン重.Text)
-        ma.mh.ChitairyokuKankyo(96) = CSng(Text布基礎単位重.Text)
+        ma.mh.ChitairyokuKankyo(90) = Val(Text布基礎立壁厚.Text)
+        ma.mh.ChitairyokuKankyo(91) = Val(Text布基礎立壁高1.Text)
+        ma.mh.ChitairyokuKankyo(92) = Val(Text布基礎立壁高2.Text)
+        ma.mh.ChitairyokuKankyo(93) = Val(Text布基礎ベース巾.Text)
+        ma.mh.ChitairyokuKankyo(94) = Val(Text布基礎コン重.Text)
+        ma.mh.ChitairyokuKankyo(95) = Val(Text布基礎土コン重.Text)
+        ma.mh.ChitairyokuKankyo(96) = Val(Text布基礎単位重.Text)
 
         sdai = ma.mh.KihonFolder & ma.ml.nhb()
         ff = Dir(sdai, vbNormal)

@@ -243,6 +243,32 @@ Public Class FileJobTests
            End Sub)
     End Sub
 
+    ' The mat foundation's defaults are saved with one box left blank: it is stored as 0, as the
+    ' weight calculation reads it, and the file is written (KihonFolder as in the settings test).
+    <Fact>
+    Public Sub FoundationDefaultsWithABlankBoxAreSaved()
+        Ui(Sub()
+               Dim f = Fresh()
+               Dim keep = mh.KihonFolder
+               Try
+                   mh.KihonFolder = NewPath("chitairyoku")
+                   For Each t In {f.Textベタ基礎外立厚, f.Textベタ基礎外立高, f.Textベタ基礎内立厚, f.Textベタ基礎内立高,
+                                  f.Textベタ基礎厚, f.Textベタ基礎コン重, f.Textベタ基礎外立厚下, f.Textベタ基礎外立高下}
+                       t.Text = "150"
+                   Next
+                   f.Textベタ基礎内立高.Text = "" : mh.ChitairyokuKankyo(83) = 400
+                   Harness.Answer = Yes
+                   Invoke(f, "Button地耐力登録8_Click", f.Button地耐力登録8, EventArgs.Empty)
+                   Harness.Answer = DialogResult.OK
+                   Assert.Equal(0, mh.ChitairyokuKankyo(83))
+                   Assert.Equal(150, mh.ChitairyokuKankyo(87))
+                   Assert.True(IO.File.Exists(mh.KihonFolder))
+               Finally
+                   mh.KihonFolder = keep
+               End Try
+           End Sub)
+    End Sub
+
     <Fact>
     Public Sub HelpAndVersionOpenAndGiveTheWindowBack()
         Ui(Sub()
