@@ -8,9 +8,9 @@ Partial Public Class maincad
     Dim KabeMemoFileNo As Integer
 
     ''' <summary>
-    ''' Shared by the twenty copy buttons and by key presses in Textベタ基礎内立高. sender.Tag is read
-    ''' through late binding and used as a number from 1 to 20, so every sender must carry such a
-    ''' Tag. 複写列数 is then zero-based, e.g. Tag 3 gives 2, the row of column C in KabeYoso.
+    ''' Shared by the twenty copy buttons. sender.Tag is read through late binding and used as a
+    ''' number from 1 to 20, the button's column. 複写列数 is then zero-based, e.g. Tag 3 gives 2,
+    ''' the row of column C in KabeYoso.
     ''' </summary>
     Private Sub 特殊複写Ｃ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button特殊複写Ａ.Click, Button特殊複写Ｂ.Click, Button特殊複写Ｃ.Click, Button特殊複写Ｄ.Click, Button特殊複写Ｅ.Click, Button特殊複写Ｆ.Click, Button特殊複写Ｇ.Click, Button特殊複写Ｈ.Click, Button特殊複写Ｉ.Click, Button特殊複写Ｊ.Click, Button特殊複写Ｋ.Click, Button特殊複写Ｌ.Click, Button特殊複写Ｍ.Click, Button特殊複写Ｎ.Click, Button特殊複写Ｏ.Click, Button特殊複写Ｐ.Click, Button特殊複写Ｑ.Click, Button特殊複写Ｒ.Click, Button特殊複写Ｓ.Click, Button特殊複写Ｔ.Click
         複写列数 = sender.Tag - 1
@@ -302,8 +302,7 @@ Partial Public Class maincad
     End Sub
 
     ''' <summary>
-    ''' Also runs on key presses in Textベタ基礎外立長. The default button is No, so pressing Enter does
-    ''' not save.
+    ''' The default button is No, so pressing Enter does not save.
     ''' </summary>
     Private Sub Button壁仕メモ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button壁仕メモ.Click
         If MessageBox.Show(ml.壁仕メモ保存確認一, ml.画面中央メッセージ, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
