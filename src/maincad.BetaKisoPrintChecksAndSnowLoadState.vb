@@ -9,8 +9,7 @@ Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' This handler also runs on every key press in Text内訳Af2. The button text is the toggle state;
-    ''' if it matches neither mzl nor mzm, nothing changes.
+    ''' The button text is the toggle state; if it matches neither mzl nor mzm, nothing changes.
     ''' </summary>
     Private Sub Buttonベタ基礎印刷全選択_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Buttonベタ基礎印刷全選択.Click
         If Buttonベタ基礎印刷全選択.Text = ma.ml.mzl Then
