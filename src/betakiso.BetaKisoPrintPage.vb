@@ -36,6 +36,11 @@ Partial Public Class betakiso
 ' that handler.
 On Error GoTo Label1
 
+        ' A case whose tick box is off only moves BetaPrintSectionNo on; the call comes back here and
+        ' the next section is drawn on the same page.
+NextSection:
+        n = BetaPrintSectionNo
+
         ' Kaidate 0 and 1 each have two sequences. The full one runs only when KeisanHoho is 11
         ' and 建物重量選択Chk is True; the shorter one runs otherwise. Case numbers differ between the
         ' four Select blocks, so a new page has to be placed in each of them separately.
@@ -100,8 +105,8 @@ On Error GoTo Label1
                                 Exit Sub
                             End If
                         Else
-                            ' With the cover box off, nothing is drawn on this call and
-                            ' HasMorePages is not set here. Only BetaPrintSectionNo and its mirror advance.
+                            ' With the cover box off, only BetaPrintSectionNo and its mirror advance, and
+                            ' the next section is drawn on this page.
                             BetaPrintSheetNo = 1
                             BetaPrintSectionNo = BetaPrintSectionNo + 1
                             ma.mh.ベタ基礎印刷MMkai = BetaPrintSheetNo
@@ -1784,8 +1789,8 @@ On Error GoTo Label1
                             BetaPrintSectionNo = 9
                             ma.mh.ベタ基礎印刷NO = 9
                             ma.mh.ベタ基礎印刷MMkai = 1
-                            ' Here the skip path sets HasMorePages to True. The matching skip path
-                            ' in the Kaidate 0 short sequence leaves it unset.
+                            ' Here the skip path sets HasMorePages to True, where the matching skip path
+                            ' in the Kaidate 0 short sequence leaves it unset. Case 9 sets it again on this page.
                             e.HasMorePages = True 'リスト印刷時
                         End If
                     Case 9
@@ -1827,8 +1832,10 @@ On Error GoTo Label1
             End If
         End If
 
-        ' Reached after a case that only moved BetaPrintSectionNo without drawing, or after a Select that matched
-        ' no Case. This keeps the error message from showing.
+        ' Reached after a case that only moved BetaPrintSectionNo without drawing: that section is drawn
+        ' on this page. Reached with BetaPrintSectionNo unchanged (a Select that matched no Case, or the
+        ' access-opening page with sheets to come), the call ends, which keeps the error message from showing.
+        If BetaPrintSectionNo <> n Then GoTo NextSection
         Exit Sub
 
 Label1:

@@ -164,6 +164,26 @@ Public Class WeightPrintTests
         Return f
     End Function
 
+    ' Mat-foundation report (BetaKisoPrintPage). Only its first page is run here: the later sections
+    ' run the stop checks tag/szv, which quit the program while the project is unsaved (Reset).
+    ' With the cover box off, the first page goes on to the plans and asks for the pages after them.
+    <Fact>
+    Public Sub MatFoundationReportWithoutCoverPrintsTheNextSection()
+        Ui(Sub()
+               Fresh()
+               mh.Kaidate = 0
+               Using b As New KabeChk6.betakiso(), page As New Bitmap(800, 1200), g = Graphics.FromImage(page)
+                   b.Checkベタ基礎表紙.Checked = False
+                   b.Checkベタ基礎面積長さ.Checked = True : b.Checkベタ基礎建物重量.Checked = True
+                   SetField(b, "BetaPrintSectionNo", 0) : SetField(b, "BetaPrintSheetNo", 1)
+                   Dim e As New Printing.PrintPageEventArgs(g, New Rectangle(0, 0, 800, 1200), New Rectangle(0, 0, 800, 1200), Nothing)
+                   Invoke(b, "BetaKisoPrintPage", b.PrintDocument1, e)
+                   Assert.True(e.HasMorePages)
+                   Assert.NotEqual(0, CInt(GetField(b, "BetaPrintSectionNo")))
+               End Using
+           End Sub)
+    End Sub
+
     ' Rules: the print gates, the snow load and the eaves/slope roof load.
 
     <Fact>
