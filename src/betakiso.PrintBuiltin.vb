@@ -16,8 +16,8 @@ Partial Public Class betakiso
         Dim pageNo As Integer
         Dim 基礎梁印刷状態 As Integer
         ' Draws the foundation beam table onto g1 as one page: the header, a watermark, an
-        ' optional page number, then blocks of two beams until the data runs out. Rows come from
-        ' kijyun_kiso_teima, starting at r1ymd.
+        ' optional page number, then up to three blocks of two beams. Rows come from
+        ' kijyun_kiso_teima, starting at r1ymd; BetaPrintSheetNo 2 asks for a page for the rest.
         Dim f1, x1, y1 As Single
         Dim f2 As Font
         Dim fP As Integer
@@ -158,7 +158,8 @@ Partial Public Class betakiso
 
         ' Each pass draws one block for two rows. Row r1ymd goes on the left half (24 to 102 mm)
         ' and row r1ymd + 1 on the right half (102 to 180 mm). r1ymd is not reset here, so it
-        ' starts wherever the caller left it and ends pointing at the last block's left row.
+        ' starts wherever the caller left it. It ends pointing at the last block's left row, or
+        ' at the next page's first row when the page is full.
         While True
             '持ちフラグセット
             If kijyun_kiso_teima(r1ymd, 2) = ml.STATUS_SIZAI() Then
@@ -951,12 +952,19 @@ Partial Public Class betakiso
             g1.DrawLine(p1, n3 + 76, y3, n3 + 76, y2)
             g1.DrawLine(p1, n3 + 128, y3, n3 + 128, y2)
             g1.DrawLine(p1, n3 + 154, y3, n3 + 154, y2)
-            ' The loop stops only when column 0 of the row after the current pair is empty.
-            ' Otherwise the next block starts 3 mm below this one.
-            If kijyun_kiso_teima(r1ymd + 2, 0) <> "" Then
+            ' The loop stops at row 8, the last possible pair, or when column 0 of the row after
+            ' the current pair is empty. Otherwise the next block starts 3 mm below this one, or,
+            ' after the third block (m3 counts them), on the next page.
+            If r1ymd < 8 AndAlso kijyun_kiso_teima(r1ymd + 2, 0) <> "" Then
                 y2 = y2 + 3
                 r1ymd = r1ymd + 2
+                m3 = m3 + 1
+                If m3 = 3 Then
+                    BetaPrintSheetNo = 2
+                    Exit While
+                End If
             Else
+                BetaPrintSheetNo = 1
                 Exit While
             End If
 

@@ -184,6 +184,35 @@ Public Class WeightPrintTests
            End Sub)
     End Sub
 
+    ' One page drawn by the named betakiso routine on a bitmap, as PNG bytes.
+    Private Shared Function BetaPage(b As KabeChk6.betakiso, routine As String) As Byte()
+        Using page As New Bitmap(800, 1200), g = Graphics.FromImage(page), m As New MemoryStream()
+            Invoke(b, routine, g)
+            page.Save(m, Imaging.ImageFormat.Png)
+            Return m.ToArray()
+        End Using
+    End Function
+
+    ' Ten beams on the indoor beam table (printbuiltin): three blocks of two fill a page, which asks for
+    ' the next; that page ends at the last pair.
+    <Fact>
+    Public Sub BeamTableGoesOnToAFurtherPage()
+        Ui(Sub()
+               Fresh()
+               Using b As New KabeChk6.betakiso()
+                   Dim rows = CType(GetField(b, "kijyun_kiso_teima"), Object(,))
+                   For r = 0 To 9 : rows(r, 0) = "FG" & (r + 1) : Next
+                   SetField(b, "r1ymd", 0)
+                   BetaPage(b, "printbuiltin")
+                   Assert.Equal(2, CInt(GetField(b, "BetaPrintSheetNo")))
+                   Assert.Equal(6, CInt(GetField(b, "r1ymd")))
+                   BetaPage(b, "printbuiltin")
+                   Assert.Equal(1, CInt(GetField(b, "BetaPrintSheetNo")))
+                   Assert.Equal(8, CInt(GetField(b, "r1ymd")))
+               End Using
+           End Sub)
+    End Sub
+
     ' Rules: the print gates, the snow load and the eaves/slope roof load.
 
     <Fact>
