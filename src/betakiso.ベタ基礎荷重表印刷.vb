@@ -1681,7 +1681,7 @@ NextKaidate2:
             If i = 3 Then
                 StrMessage = Format(Val(maincad.Label簡２壁重量.Text), ml.kfa)
             ElseIf i = 4 Then
-                StrMessage = Format(Val(maincad.Label簡２壁重量.Text), ml.kfa)
+                StrMessage = Format(Val(maincad.Label簡１壁重量.Text), ml.kfa)
             End If
 
             Size1 = 陸.MeasureString(StrMessage, Font, 1000, TateX)

@@ -213,6 +213,26 @@ Public Class WeightPrintTests
            End Sub)
     End Sub
 
+    ' The two-storey load sheet (ベタ基礎荷重表印刷): the lower storey's wall block prints the lower
+    ' storey's wall weight, so two such weights give two different pages.
+    <Fact>
+    Public Sub LoadSheetLowerWallBlockShowsItsOwnWeight()
+        Ui(Sub()
+               Dim f = Fresh()
+               mh.Kaidate = 1
+               f.Label簡２壁重量.Text = "10"
+               Dim drawn As New List(Of Byte())
+               Using b As New KabeChk6.betakiso()
+                   For Each w In {"20", "30"}
+                       f.Label簡１壁重量.Text = w : mh.ベタ基礎印刷頁 = 0   ' the same page number on both
+                       drawn.Add(BetaPage(b, "ベタ基礎荷重表印刷"))
+                   Next
+               End Using
+               f.Label簡１壁重量.Text = "" : f.Label簡２壁重量.Text = "" : mh.Kaidate = 0
+               Assert.NotEqual(drawn(0), drawn(1))
+           End Sub)
+    End Sub
+
     ' Rules: the print gates, the snow load and the eaves/slope roof load.
 
     <Fact>
