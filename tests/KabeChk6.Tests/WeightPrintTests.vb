@@ -164,6 +164,75 @@ Public Class WeightPrintTests
         Return f
     End Function
 
+    ' Mat-foundation report (BetaKisoPrintPage). Only its first page is run here: the later sections
+    ' run the stop checks tag/szv, which quit the program while the project is unsaved (Reset).
+    ' With the cover box off, the first page goes on to the plans and asks for the pages after them.
+    <Fact>
+    Public Sub MatFoundationReportWithoutCoverPrintsTheNextSection()
+        Ui(Sub()
+               Fresh()
+               mh.Kaidate = 0
+               Using b As New KabeChk6.betakiso(), page As New Bitmap(800, 1200), g = Graphics.FromImage(page)
+                   b.Checkベタ基礎表紙.Checked = False
+                   b.Checkベタ基礎面積長さ.Checked = True : b.Checkベタ基礎建物重量.Checked = True
+                   SetField(b, "BetaPrintSectionNo", 0) : SetField(b, "BetaPrintSheetNo", 1)
+                   Dim e As New Printing.PrintPageEventArgs(g, New Rectangle(0, 0, 800, 1200), New Rectangle(0, 0, 800, 1200), Nothing)
+                   Invoke(b, "BetaKisoPrintPage", b.PrintDocument1, e)
+                   Assert.True(e.HasMorePages)
+                   Assert.NotEqual(0, CInt(GetField(b, "BetaPrintSectionNo")))
+               End Using
+           End Sub)
+    End Sub
+
+    ' One page drawn by the named betakiso routine on a bitmap, as PNG bytes.
+    Private Shared Function BetaPage(b As KabeChk6.betakiso, routine As String) As Byte()
+        Using page As New Bitmap(800, 1200), g = Graphics.FromImage(page), m As New MemoryStream()
+            Invoke(b, routine, g)
+            page.Save(m, Imaging.ImageFormat.Png)
+            Return m.ToArray()
+        End Using
+    End Function
+
+    ' Ten beams on the indoor beam table (printbuiltin): three blocks of two fill a page, which asks for
+    ' the next; that page ends at the last pair.
+    <Fact>
+    Public Sub BeamTableGoesOnToAFurtherPage()
+        Ui(Sub()
+               Fresh()
+               Using b As New KabeChk6.betakiso()
+                   Dim rows = CType(GetField(b, "kijyun_kiso_teima"), Object(,))
+                   For r = 0 To 9 : rows(r, 0) = "FG" & (r + 1) : Next
+                   SetField(b, "r1ymd", 0)
+                   BetaPage(b, "printbuiltin")
+                   Assert.Equal(2, CInt(GetField(b, "BetaPrintSheetNo")))
+                   Assert.Equal(6, CInt(GetField(b, "r1ymd")))
+                   BetaPage(b, "printbuiltin")
+                   Assert.Equal(1, CInt(GetField(b, "BetaPrintSheetNo")))
+                   Assert.Equal(8, CInt(GetField(b, "r1ymd")))
+               End Using
+           End Sub)
+    End Sub
+
+    ' The two-storey load sheet (ベタ基礎荷重表印刷): the lower storey's wall block prints the lower
+    ' storey's wall weight, so two such weights give two different pages.
+    <Fact>
+    Public Sub LoadSheetLowerWallBlockShowsItsOwnWeight()
+        Ui(Sub()
+               Dim f = Fresh()
+               mh.Kaidate = 1
+               f.Label簡２壁重量.Text = "10"
+               Dim drawn As New List(Of Byte())
+               Using b As New KabeChk6.betakiso()
+                   For Each w In {"20", "30"}
+                       f.Label簡１壁重量.Text = w : mh.ベタ基礎印刷頁 = 0   ' the same page number on both
+                       drawn.Add(BetaPage(b, "ベタ基礎荷重表印刷"))
+                   Next
+               End Using
+               f.Label簡１壁重量.Text = "" : f.Label簡２壁重量.Text = "" : mh.Kaidate = 0
+               Assert.NotEqual(drawn(0), drawn(1))
+           End Sub)
+    End Sub
+
     ' Rules: the print gates, the snow load and the eaves/slope roof load.
 
     <Fact>
