@@ -104,13 +104,13 @@ ERR0:
                     End If
                     bre = True
                     If Check平面図.Checked Then
-                        ' bpl picks the set: 2 gives the plan drawing, 3 moves bpj on to 32, and
-                        ' any value other than 4 prints the NOZU pages.
+                        ' bpl picks the set: 2 gives the plan drawing, 3 and 4 move bpj on to 32,
+                        ' and any other value prints the NOZU pages.
                         If bpl = 2 Then
                             GoTo 平面図
-                        ElseIf bpl = 3 Then
+                        ElseIf bpl = 3 Or bpl = 4 Then
                             bpj = bpj + 1
-                        ElseIf bpl <> 4 Then
+                        Else
                             GoTo NOZU
                         End If
                     Else

@@ -246,4 +246,29 @@ Public Class PrintTests
                End Using
            End Sub)
     End Sub
+
+    ' The A3 plan set (PrintDocument3) after its last plan page with the column-load area box
+    ' ticked (bpl 4; those pages are PrintDocument1's): the next page ends the set. A project is
+    ' open (the loader clears stuvwxy). A dispatcher that loops is moved on after 20 s.
+    <Fact>
+    Public Sub PlanSetAfterTheColumnLoadAreaBoxEndsTheSet()
+        Ui(Sub()
+               Using p As New KabeChk6.insatu(), page As New Bitmap(100, 100), g = Graphics.FromImage(page)
+                   p.Check平面図.Checked = True
+                   mh.stuvwxy = False
+                   SetField(p, "bpj", 31) : SetField(p, "bpl", 4)
+                   Dim e As New PrintPageEventArgs(g, New Rectangle(0, 0, 100, 100), New Rectangle(0, 0, 100, 100), New PageSettings())
+                   Dim stuck = False
+                   Using watchdog As New Threading.Timer(Sub(state)
+                                                             stuck = True
+                                                             SetField(p, "bpl", 3)
+                                                         End Sub, Nothing, 20000, Threading.Timeout.Infinite)
+                       Invoke(p, "PrintDocument3_PrintPage", p.PrintDocument3, e)
+                   End Using
+                   Assert.False(stuck)
+                   Assert.False(e.HasMorePages)
+               End Using
+           End Sub)
+    End Sub
+
 End Class
