@@ -35,6 +35,7 @@ Partial Public Class insatu
         Dim q As Integer
         Dim yori As Integer = 0
         Dim xori As Integer = 0
+        Dim nori As Integer = 1
 
         On Error GoTo PreviewError
 
@@ -248,6 +249,7 @@ hh181:
                         ' NanameSinCount 0 every number is refused.
                         If (st軸組Ｘ方向Ｙ名 > 0) And (st軸組Ｘ方向Ｙ名 <= (mh.NanameSinCount)) Then
                             mh.NTori = st軸組Ｘ方向Ｙ名
+                            nori = st軸組Ｘ方向Ｙ名
                             st軸組Ｘ方向番号 = 0
                             bt軸組 = False
                         Else
@@ -507,10 +509,9 @@ hh114:
             st参照通芯 = 1
             mh.YukaKukakuHoko = 1                        '05-05-27
 
-            ' NTori is set to 1 for every preview, replacing the number taken from the diagonal
-            ' axis box above. YTori and XTori get yori and xori, which stay 0 for a direction left
-            ' unticked or not resolved.
-            mh.NTori = 1
+            ' NTori, YTori and XTori get nori, yori and xori: the axes resolved above, or 1 for the
+            ' diagonal and 0 for a direction left unticked or not resolved.
+            mh.NTori = nori
             mh.YTori = yori
             mh.XTori = xori
 

@@ -271,4 +271,22 @@ Public Class PrintTests
            End Sub)
     End Sub
 
+    ' The preview with the diagonal frame box ticked and axis 2 of two typed: the frame pages start
+    ' at axis 2 (NTori). The buttons' Tags are hidden: a button with Tag 3 (A3) stands in, and with
+    ' no plan box ticked it stops at its notice after the axes are taken.
+    <Fact>
+    Public Sub PreviewKeepsTheTypedDiagonalAxis()
+        Ui(Sub()
+               Using p As New KabeChk6.insatu()
+                   Dim printer = New PrinterSettings().PrinterName
+                   p.Comboプリンター.Items.Add(printer) : p.Comboプリンター.Text = printer
+                   p.Check軸組斜め方向.Checked = True : p.Text軸組斜め軸.Text = "2"
+                   mh.NanameSinCount = 2
+                   Invoke(p, "Buttonプレビュー_Click", New Button() With {.Tag = 3}, EventArgs.Empty)
+                   Dim taken = mh.NTori
+                   mh.NanameSinCount = 0 : mh.NTori = 1
+                   Assert.Equal(2, CInt(taken))
+               End Using
+           End Sub)
+    End Sub
 End Class
