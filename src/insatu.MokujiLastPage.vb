@@ -445,12 +445,12 @@ Partial Public Class insatu
         If Check柱の小径.Checked Then
             btv = ma.ml.luy
             textSize = g.MeasureString(btv, fnt, 2000, fmt)
-            ' When 柱負担4印刷 is checked without 柱負担5印刷, btv still holds ma.ml.luy, and that text is
-            ' drawn as the label.
             If Not maincad.Check柱負担4印刷.Checked Then
                 btv = ma.ml.ΜБ()
             ElseIf maincad.Check柱負担4印刷.Checked And maincad.Check柱負担5印刷.Checked Then
                 btv = ma.ml.ΜВ()
+            Else
+                btv = ma.ml.ΜБ()
             End If
             x = ma.mh.PLeft + 40
             y = bqx - Math.Round(textSize.Height / 2, 0)
