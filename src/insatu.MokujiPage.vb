@@ -641,6 +641,8 @@ GTO12:
                 btv = ma.ml.ΜБ()
             ElseIf My.Forms.maincad.Check柱負担4印刷.Checked = True And My.Forms.maincad.Check柱負担5印刷.Checked = True Then
                 btv = ma.ml.ΜВ()
+            Else
+                btv = ma.ml.ΜБ()
             End If
 
             xp = ma.mh.PLeft + 40
