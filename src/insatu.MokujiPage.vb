@@ -655,11 +655,10 @@ GTO12:
             xp = ma.mh.PLeft + 150 - Math.Round(ss2.Width, 0)
             yp = bqx - Math.Round(ss2.Height / 2, 0)
             aa.DrawString(btv, gp, Brushes.Black, xp, yp)
-            ' With the trailing +1 this gives 2 pages when Check柱負担4印刷 is unchecked, 3 when both 4
-            ' and 5 are checked, and 1 when only 4 is checked.
-            If My.Forms.maincad.Check柱負担4印刷.Checked = False Then
+            ' With the trailing +1 this gives 2 pages, and 3 when Check柱負担5印刷 adds 柱小径描画4.
+            If My.Forms.maincad.Check柱負担5印刷.Checked = False Then
                 k = k + 1
-            ElseIf My.Forms.maincad.Check柱負担4印刷.Checked = True And My.Forms.maincad.Check柱負担5印刷.Checked = True Then
+            Else
                 k = k + 2
             End If
             k = k + 1

@@ -289,4 +289,30 @@ Public Class PrintTests
                End Using
            End Sub)
     End Sub
+
+    ' The contents page (目次描画) counts the column-size section as the sequencer prints it: two
+    ' pages, and a third (柱小径描画4) with load option 5, so the frame X row after it starts there.
+    <Fact>
+    Public Sub ContentsCountsTheColumnSizePages()
+        Ui(Sub()
+               Dim f = MainWindow()
+               Dim was = {f.Check柱負担4印刷.Checked, f.Check柱負担5印刷.Checked}
+               Dim starts As New List(Of Integer)
+               Using p As New KabeChk6.insatu(), page As New Bitmap(800, 1200), g = Graphics.FromImage(page)
+                   For Each c In {p.Check柱の小径, p.Check軸組Ｘ方向}
+                       Try
+                           c.Checked = True
+                       Catch ex As InvalidCastException
+                       End Try
+                   Next
+                   For Each options In {({True, False}), ({False, True}), ({True, True})}
+                       f.Check柱負担4印刷.Checked = options(0) : f.Check柱負担5印刷.Checked = options(1)
+                       Invoke(p, "目次描画", g)
+                       starts.Add(CInt(GetField(p, "bpb")))
+                   Next
+               End Using
+               f.Check柱負担4印刷.Checked = was(0) : f.Check柱負担5印刷.Checked = was(1)
+               Assert.Equal({starts(2) - 1, starts(2)}, {starts(0), starts(1)})
+           End Sub)
+    End Sub
 End Class
