@@ -87,9 +87,9 @@ Partial Public Class insatu
         posY = (ma.mh.PTop + 57 - (textSize.Height / 2))
         g.DrawString(btv, fnt, Brushes.Black, posX, posY)
 
-        ' The grade line is drawn only when TaiSinTokyu is above 1. Wind text is appended only
-        ' for TaiHuTokyu values 1 or 2.
-        If ma.mh.TaiSinTokyu > 1 Then
+        ' The grade line is drawn when TaiSinTokyu is above 1 or TaiHuTokyu is 2, as the grade
+        ' page (準耐力壁等計算描画2) is. Wind text is appended only for TaiHuTokyu values 1 or 2.
+        If ma.mh.TaiSinTokyu > 1 Or ma.mh.TaiHuTokyu = 2 Then
             If ma.mh.TaiSinTokyu = 1 Then
                 btv = ma.ml.ΜΎ()
             ElseIf ma.mh.TaiSinTokyu = 2 Then

@@ -387,9 +387,9 @@ Partial Public Class insatu
             x = ma.mh.PLeft + 150 - Math.Round(textSize.Width, 0)
             y = bqx - Math.Round(textSize.Height / 2, 0)
             g.DrawString(btv, fnt, Brushes.Black, x, y)
-            ' An extra row is listed only when TaiSinTokyu is above 1. Its label gets a suffix
-            ' only for TaiHuTokyu 1 or 2.
-            If ma.mh.TaiSinTokyu > 1 Then
+            ' An extra row is listed only when TaiSinTokyu is above 1 or TaiHuTokyu is 2. Its label
+            ' gets a suffix only for TaiHuTokyu 1 or 2.
+            If ma.mh.TaiSinTokyu > 1 Or ma.mh.TaiHuTokyu = 2 Then
                 bqx = bqx + 10
                 If ma.mh.TaiSinTokyu = 1 Then
                     btv = ma.ml.ΜЋ

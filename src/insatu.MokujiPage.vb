@@ -575,9 +575,9 @@ GTO12:
             xp = ma.mh.PLeft + 150 - Math.Round(ss2.Width, 0)
             yp = bqx - Math.Round(ss2.Height / 2, 0)
             aa.DrawString(btv, gp, Brushes.Black, xp, yp)
-            ' For TaiSinTokyu = 1 there is one row and one page; otherwise a second row for the
-            ' grade table starts at k + 1 and the two take a page each.
-            If ma.mh.TaiSinTokyu = 1 Then
+            ' For TaiSinTokyu = 1 without TaiHuTokyu 2 there is one row and one page; otherwise a
+            ' second row for the grade table starts at k + 1 and the two take a page each.
+            If ma.mh.TaiSinTokyu = 1 And ma.mh.TaiHuTokyu <> 2 Then
                 k = k + 1
             Else
                 bqx = bqx + 10

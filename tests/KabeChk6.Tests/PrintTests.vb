@@ -315,4 +315,23 @@ Public Class PrintTests
                Assert.Equal({starts(2) - 1, starts(2)}, {starts(0), starts(1)})
            End Sub)
     End Sub
+
+    ' The contents page counts the wall-quantity section's grade page (準耐力壁等計算描画2) where the
+    ' sequencer prints it: seismic grade above 1, or wind grade 2 with seismic grade 1.
+    <Fact>
+    Public Sub ContentsCountsTheGradePageForWindGrade2()
+        Ui(Sub()
+               Dim starts As New List(Of Integer)
+               Using p As New KabeChk6.insatu(), page As New Bitmap(800, 1200), g = Graphics.FromImage(page)
+                   p.Check壁量計算.Checked = True : p.Check軸組Ｘ方向.Checked = True
+                   For Each grades In {({1, 1}), ({1, 2}), ({2, 1})}
+                       mh.TaiSinTokyu = grades(0) : mh.TaiHuTokyu = grades(1)
+                       Invoke(p, "目次描画", g)
+                       starts.Add(CInt(GetField(p, "bpb")))
+                   Next
+               End Using
+               mh.TaiSinTokyu = 1 : mh.TaiHuTokyu = 1
+               Assert.Equal({starts(0) + 1, starts(0) + 1}, {starts(1), starts(2)})
+           End Sub)
+    End Sub
 End Class
