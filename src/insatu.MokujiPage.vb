@@ -575,9 +575,9 @@ GTO12:
             xp = ma.mh.PLeft + 150 - Math.Round(ss2.Width, 0)
             yp = bqx - Math.Round(ss2.Height / 2, 0)
             aa.DrawString(btv, gp, Brushes.Black, xp, yp)
-            ' For TaiSinTokyu = 1 there is one row and one page; otherwise a second row for the
-            ' grade table starts at k + 1 and the two take a page each.
-            If ma.mh.TaiSinTokyu = 1 Then
+            ' For TaiSinTokyu = 1 without TaiHuTokyu 2 there is one row and one page; otherwise a
+            ' second row for the grade table starts at k + 1 and the two take a page each.
+            If ma.mh.TaiSinTokyu = 1 And ma.mh.TaiHuTokyu <> 2 Then
                 k = k + 1
             Else
                 bqx = bqx + 10
@@ -641,6 +641,8 @@ GTO12:
                 btv = ma.ml.ΜБ()
             ElseIf My.Forms.maincad.Check柱負担4印刷.Checked = True And My.Forms.maincad.Check柱負担5印刷.Checked = True Then
                 btv = ma.ml.ΜВ()
+            Else
+                btv = ma.ml.ΜБ()
             End If
 
             xp = ma.mh.PLeft + 40
@@ -653,11 +655,10 @@ GTO12:
             xp = ma.mh.PLeft + 150 - Math.Round(ss2.Width, 0)
             yp = bqx - Math.Round(ss2.Height / 2, 0)
             aa.DrawString(btv, gp, Brushes.Black, xp, yp)
-            ' With the trailing +1 this gives 2 pages when Check柱負担4印刷 is unchecked, 3 when both 4
-            ' and 5 are checked, and 1 when only 4 is checked.
-            If My.Forms.maincad.Check柱負担4印刷.Checked = False Then
+            ' With the trailing +1 this gives 2 pages, and 3 when Check柱負担5印刷 adds 柱小径描画4.
+            If My.Forms.maincad.Check柱負担5印刷.Checked = False Then
                 k = k + 1
-            ElseIf My.Forms.maincad.Check柱負担4印刷.Checked = True And My.Forms.maincad.Check柱負担5印刷.Checked = True Then
+            Else
                 k = k + 2
             End If
             k = k + 1

@@ -246,4 +246,92 @@ Public Class PrintTests
                End Using
            End Sub)
     End Sub
+
+    ' The A3 plan set (PrintDocument3) after its last plan page with the column-load area box
+    ' ticked (bpl 4; those pages are PrintDocument1's): the next page ends the set. A project is
+    ' open (the loader clears stuvwxy). A dispatcher that loops is moved on after 20 s.
+    <Fact>
+    Public Sub PlanSetAfterTheColumnLoadAreaBoxEndsTheSet()
+        Ui(Sub()
+               Using p As New KabeChk6.insatu(), page As New Bitmap(100, 100), g = Graphics.FromImage(page)
+                   p.Check平面図.Checked = True
+                   mh.stuvwxy = False
+                   SetField(p, "bpj", 31) : SetField(p, "bpl", 4)
+                   Dim e As New PrintPageEventArgs(g, New Rectangle(0, 0, 100, 100), New Rectangle(0, 0, 100, 100), New PageSettings())
+                   Dim stuck = False
+                   Using watchdog As New Threading.Timer(Sub(state)
+                                                             stuck = True
+                                                             SetField(p, "bpl", 3)
+                                                         End Sub, Nothing, 20000, Threading.Timeout.Infinite)
+                       Invoke(p, "PrintDocument3_PrintPage", p.PrintDocument3, e)
+                   End Using
+                   Assert.False(stuck)
+                   Assert.False(e.HasMorePages)
+               End Using
+           End Sub)
+    End Sub
+
+    ' The preview with the diagonal frame box ticked and axis 2 of two typed: the frame pages start
+    ' at axis 2 (NTori). The buttons' Tags are hidden: a button with Tag 3 (A3) stands in, and with
+    ' no plan box ticked it stops at its notice after the axes are taken.
+    <Fact>
+    Public Sub PreviewKeepsTheTypedDiagonalAxis()
+        Ui(Sub()
+               Using p As New KabeChk6.insatu()
+                   Dim printer = New PrinterSettings().PrinterName
+                   p.Comboプリンター.Items.Add(printer) : p.Comboプリンター.Text = printer
+                   p.Check軸組斜め方向.Checked = True : p.Text軸組斜め軸.Text = "2"
+                   mh.NanameSinCount = 2
+                   Invoke(p, "Buttonプレビュー_Click", New Button() With {.Tag = 3}, EventArgs.Empty)
+                   Dim taken = mh.NTori
+                   mh.NanameSinCount = 0 : mh.NTori = 1
+                   Assert.Equal(2, CInt(taken))
+               End Using
+           End Sub)
+    End Sub
+
+    ' The contents page (目次描画) counts the column-size section as the sequencer prints it: two
+    ' pages, and a third (柱小径描画4) with load option 5, so the frame X row after it starts there.
+    <Fact>
+    Public Sub ContentsCountsTheColumnSizePages()
+        Ui(Sub()
+               Dim f = MainWindow()
+               Dim was = {f.Check柱負担4印刷.Checked, f.Check柱負担5印刷.Checked}
+               Dim starts As New List(Of Integer)
+               Using p As New KabeChk6.insatu(), page As New Bitmap(800, 1200), g = Graphics.FromImage(page)
+                   For Each c In {p.Check柱の小径, p.Check軸組Ｘ方向}
+                       Try
+                           c.Checked = True
+                       Catch ex As InvalidCastException
+                       End Try
+                   Next
+                   For Each options In {({True, False}), ({False, True}), ({True, True})}
+                       f.Check柱負担4印刷.Checked = options(0) : f.Check柱負担5印刷.Checked = options(1)
+                       Invoke(p, "目次描画", g)
+                       starts.Add(CInt(GetField(p, "bpb")))
+                   Next
+               End Using
+               f.Check柱負担4印刷.Checked = was(0) : f.Check柱負担5印刷.Checked = was(1)
+               Assert.Equal({starts(2) - 1, starts(2)}, {starts(0), starts(1)})
+           End Sub)
+    End Sub
+
+    ' The contents page counts the wall-quantity section's grade page (準耐力壁等計算描画2) where the
+    ' sequencer prints it: seismic grade above 1, or wind grade 2 with seismic grade 1.
+    <Fact>
+    Public Sub ContentsCountsTheGradePageForWindGrade2()
+        Ui(Sub()
+               Dim starts As New List(Of Integer)
+               Using p As New KabeChk6.insatu(), page As New Bitmap(800, 1200), g = Graphics.FromImage(page)
+                   p.Check壁量計算.Checked = True : p.Check軸組Ｘ方向.Checked = True
+                   For Each grades In {({1, 1}), ({1, 2}), ({2, 1})}
+                       mh.TaiSinTokyu = grades(0) : mh.TaiHuTokyu = grades(1)
+                       Invoke(p, "目次描画", g)
+                       starts.Add(CInt(GetField(p, "bpb")))
+                   Next
+               End Using
+               mh.TaiSinTokyu = 1 : mh.TaiHuTokyu = 1
+               Assert.Equal({starts(0) + 1, starts(0) + 1}, {starts(1), starts(2)})
+           End Sub)
+    End Sub
 End Class
