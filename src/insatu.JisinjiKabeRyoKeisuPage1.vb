@@ -2028,7 +2028,7 @@ L4:
                         pstr = Format(mh.TyokuYukaMenseki(1) - mh.TyokuKoyaMenseki(1) + mh.TyokuYukaMenseki(2) + mh.TyokuYukaMenseki(3), ml.kfa)
                     End If
                     If bpn = 2 Then
-                        pstr = Format((mh.TyokuYukaMenseki(2) + mh.TyokuKoryoMenseki(2) - mh.TyokuKoyaMenseki(2)) * mh.YukaJuryo(1) + (mh.TyokuYukaMenseki(3) - mh.TyokuKoyaMenseki(3)), ml.kfa)
+                        pstr = Format((mh.TyokuYukaMenseki(2) + mh.TyokuKoryoMenseki(2) - mh.TyokuKoyaMenseki(2)) + (mh.TyokuYukaMenseki(3) - mh.TyokuKoyaMenseki(3)), ml.kfa)
                     End If
                 End If
             End If

@@ -66,6 +66,28 @@ Public Class PrintTests
         Next
     End Sub
 
+    ' The floor-area page (地震時壁量係数描画1) of the level 2 pass of a three-storey project (Kaidate 2),
+    ' weighting off and no boundary rows: the grand total is the plain sum of areas, so the upper
+    ' level's weight YukaJuryo(1) leaves the page as it is.
+    <Fact>
+    Public Sub UnweightedAreaTotalIgnoresTheFloorWeight()
+        Ui(Sub()
+               mh.OmomiChk = False : mh.YukamensekiKoryoChk = False : mh.Kaidate = 2
+               mh.PLeft = 0 : mh.PTop = 0
+               mh.SumYukaMenseki(2) = 50 : mh.TyokuYukaMenseki(2) = 50 : mh.TyokuYukaMenseki(3) = 30
+               Dim drawn As New List(Of Byte())
+               Using p As New KabeChk6.insatu()
+                   SetField(p, "bpn", 2)
+                   For Each w In {1.0, 1.5}
+                       mh.YukaJuryo(1) = w
+                       drawn.Add(PagePng(p, "地震時壁量係数描画1"))
+                   Next
+               End Using
+               mh.Kaidate = 0 : mh.SumYukaMenseki(2) = 0 : mh.TyokuYukaMenseki(2) = 0 : mh.TyokuYukaMenseki(3) = 0
+               Assert.Equal(drawn(0), drawn(1))
+           End Sub)
+    End Sub
+
     ' Runs a print set, recording the section of each page as the dispatcher leaves it.
     Private Shared Function Pages(doc As PrintDocument, p As KabeChk6.insatu, controller As PrintController) As List(Of Integer)
         Dim seen As New List(Of Integer)
