@@ -511,7 +511,7 @@ Partial Public Class insatu
                 ' Row 77 ends the body early; at 3 units a row that is 231 units. The remaining
                 ' rows and all performance rows are dropped, and drawing goes straight to the
                 ' totals.
-                If X = 77 Then GoTo 次ぺージが必要
+                If X = 77 Then PMEi = PMEi + (X + 1) * 3 : GoTo 次ぺージが必要
 
             Next
 
@@ -602,7 +602,7 @@ Partial Public Class insatu
                     ' This limit counts only the performance rows, with X starting again at 1. It
                     ' therefore ends the loop only when there are at least 77 of them, however
                     ' many wall rows came before.
-                    If X = 77 Then GoTo 次ぺージが必要
+                    If X = 77 Then PMEi = PMEi + (X + 1) * 3 : GoTo 次ぺージが必要
 
                 Next
 
@@ -844,7 +844,7 @@ Partial Public Class insatu
                 PMEb = PMEi + (X * 3)
                 ｺｳ.DrawString(i1, PFont, Brushes.Black, PMEa, PMEb)
 
-                If X = 77 Then GoTo 次ぺージが必要
+                If X = 77 Then PMEi = PMEi + (X + 1) * 3 : GoTo 次ぺージが必要
 
             Next
 
@@ -927,7 +927,7 @@ Partial Public Class insatu
                     ' In this branch the limit adds the wall-row count, so wall rows and
                     ' performance rows together stop at 77. The test is an equality, so it
                     ' triggers only when the sum reaches exactly 77 inside this loop.
-                    If mh.KabeMaisuDataY(bpn) + X = 77 Then GoTo 次ぺージが必要
+                    If mh.KabeMaisuDataY(bpn) + X = 77 Then PMEi = PMEi + (X + 1) * 3 : GoTo 次ぺージが必要
 
                 Next
 

@@ -88,6 +88,26 @@ Public Class PrintTests
            End Sub)
     End Sub
 
+    ' The wall-quantity table (壁量計算Y描画) of a floor with 77 performance rows in X, the most a
+    ' page takes: the totals and the frame's bottom rule sit below the rows, so no rule crosses the
+    ' body at x = 100 mm between the header (18 mm) and the last row (16.5 + 77 × 3 mm). (The wall
+    ' rows, which stop at 77 the same way, pad through LenB, a hidden encoding name.)
+    <Fact>
+    Public Sub WallQuantityTotalsOfAFullPageSitBelowItsRows()
+        Ui(Sub()
+               mh.PLeft = 0 : mh.PTop = 0
+               mh.KabeMaisuDataX(1) = 0 : mh.Seino_KabeMaisuDataX(1) = 77
+               Using p As New KabeChk6.insatu(), page As New Bitmap(800, 1200), g = Graphics.FromImage(page)
+                   SetField(p, "bpn", 1) : SetField(p, "bpk", 1)
+                   g.PageUnit = GraphicsUnit.Millimeter
+                   Invoke(p, "壁量計算Y描画", g)
+                   mh.Seino_KabeMaisuDataX(1) = 0
+                   Dim x = CInt(100 * g.DpiX / 25.4), top = CInt(20 * g.DpiY / 25.4), bottom = CInt(248 * g.DpiY / 25.4)
+                   Assert.Empty(Enumerable.Range(top, bottom - top).Where(Function(y) page.GetPixel(x, y).A > 0))
+               End Using
+           End Sub)
+    End Sub
+
     ' Runs a print set, recording the section of each page as the dispatcher leaves it.
     Private Shared Function Pages(doc As PrintDocument, p As KabeChk6.insatu, controller As PrintController) As List(Of Integer)
         Dim seen As New List(Of Integer)
