@@ -191,8 +191,8 @@ Partial Public Class insatu
             ''文字
             ｇ.ScaleTransform(1, -1)
             Dim stringSize As SizeF = ｇ.MeasureString(文字, F1, 1000, sf)
-            s4 = ma.mh.MaxWidthX1(bpn) + 80
-            s5 = -ma.mh.MaxWidthY1(bpn) - 80 - stringSize.Height
+            s4 = ma.mh.MaxWidthX2(bpn) + 80
+            s5 = -ma.mh.MaxWidthY2(bpn) - 80 - stringSize.Height
             ｇ.DrawString(文字, F1, b6, s4, s5)
             ｇ.ScaleTransform(1, -1)
         ElseIf jisyakubetu2 = 4 Then
