@@ -205,12 +205,12 @@ Partial Public Class insatu
             End If
             P6.Width = 30
             XY6(1) = ma.mh.MaxWidthX2(bpn)
-            XY6(2) = ma.mh.MaxWidthY2(bpn)
+            XY6(2) = ma.mh.MaxWidthY1(bpn)
             ｇ.DrawEllipse(P6, XY6(1) - 50, XY6(2) - 50, 100, 100)
             ''文字
             ｇ.ScaleTransform(1, -1)
             Dim stringSize As SizeF = ｇ.MeasureString(文字, F1, 1000, sf)
-            s4 = ma.mh.MaxWidthX1(bpn) + 80
+            s4 = ma.mh.MaxWidthX2(bpn) + 80
             s5 = -ma.mh.MaxWidthY1(bpn) + 80
             ｇ.DrawString(文字, F1, b6, s4, s5)
             ｇ.ScaleTransform(1, -1)

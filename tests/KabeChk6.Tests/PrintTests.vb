@@ -108,6 +108,24 @@ Public Class PrintTests
            End Sub)
     End Sub
 
+    ' The room-wall mark (室内壁) of corner 4 circles the X2,Y1 corner of the MaxWidth box; corner 3
+    ' is X2,Y2.
+    <Fact>
+    Public Sub RoomWallMark4CirclesTheX2Y1Corner()
+        Ui(Sub()
+               mh.MaxWidthX1(1) = 1000 : mh.MaxWidthX2(1) = 3000 : mh.MaxWidthY1(1) = 1000 : mh.MaxWidthY2(1) = 3000
+               Using p As New KabeChk6.insatu(), page As New Bitmap(200, 200), g = Graphics.FromImage(page)
+                   SetField(p, "bpn", 1) : SetField(p, "jisyakubetu2", 4)
+                   g.ScaleTransform(0.05F, 0.05F)
+                   Invoke(p, "室内壁", g)
+                   mh.MaxWidthX1(1) = 0 : mh.MaxWidthX2(1) = 0 : mh.MaxWidthY1(1) = 0 : mh.MaxWidthY2(1) = 0
+                   Dim inked = Function(cx As Integer, cy As Integer) Enumerable.Range(cx - 4, 9).Any(Function(px) Enumerable.Range(cy - 4, 9).Any(Function(py) page.GetPixel(px, py).A > 0))
+                   Assert.True(inked(150, 50))
+                   Assert.False(inked(150, 150))
+               End Using
+           End Sub)
+    End Sub
+
     ' Runs a print set, recording the section of each page as the dispatcher leaves it.
     Private Shared Function Pages(doc As PrintDocument, p As KabeChk6.insatu, controller As PrintController) As List(Of Integer)
         Dim seen As New List(Of Integer)
