@@ -66,6 +66,66 @@ Public Class PrintTests
         Next
     End Sub
 
+    ' The floor-area page (地震時壁量係数描画1) of the level 2 pass of a three-storey project (Kaidate 2),
+    ' weighting off and no boundary rows: the grand total is the plain sum of areas, so the upper
+    ' level's weight YukaJuryo(1) leaves the page as it is.
+    <Fact>
+    Public Sub UnweightedAreaTotalIgnoresTheFloorWeight()
+        Ui(Sub()
+               mh.OmomiChk = False : mh.YukamensekiKoryoChk = False : mh.Kaidate = 2
+               mh.PLeft = 0 : mh.PTop = 0
+               mh.SumYukaMenseki(2) = 50 : mh.TyokuYukaMenseki(2) = 50 : mh.TyokuYukaMenseki(3) = 30
+               Dim drawn As New List(Of Byte())
+               Using p As New KabeChk6.insatu()
+                   SetField(p, "bpn", 2)
+                   For Each w In {1.0, 1.5}
+                       mh.YukaJuryo(1) = w
+                       drawn.Add(PagePng(p, "地震時壁量係数描画1"))
+                   Next
+               End Using
+               mh.Kaidate = 0 : mh.SumYukaMenseki(2) = 0 : mh.TyokuYukaMenseki(2) = 0 : mh.TyokuYukaMenseki(3) = 0
+               Assert.Equal(drawn(0), drawn(1))
+           End Sub)
+    End Sub
+
+    ' The wall-quantity table (壁量計算Y描画) of a floor with 77 performance rows in X, the most a
+    ' page takes: the totals and the frame's bottom rule sit below the rows, so no rule crosses the
+    ' body at x = 100 mm between the header (18 mm) and the last row (16.5 + 77 × 3 mm). (The wall
+    ' rows, which stop at 77 the same way, pad through LenB, a hidden encoding name.)
+    <Fact>
+    Public Sub WallQuantityTotalsOfAFullPageSitBelowItsRows()
+        Ui(Sub()
+               mh.PLeft = 0 : mh.PTop = 0
+               mh.KabeMaisuDataX(1) = 0 : mh.Seino_KabeMaisuDataX(1) = 77
+               Using p As New KabeChk6.insatu(), page As New Bitmap(800, 1200), g = Graphics.FromImage(page)
+                   SetField(p, "bpn", 1) : SetField(p, "bpk", 1)
+                   g.PageUnit = GraphicsUnit.Millimeter
+                   Invoke(p, "壁量計算Y描画", g)
+                   mh.Seino_KabeMaisuDataX(1) = 0
+                   Dim x = CInt(100 * g.DpiX / 25.4), top = CInt(20 * g.DpiY / 25.4), bottom = CInt(248 * g.DpiY / 25.4)
+                   Assert.Empty(Enumerable.Range(top, bottom - top).Where(Function(y) page.GetPixel(x, y).A > 0))
+               End Using
+           End Sub)
+    End Sub
+
+    ' The room-wall mark (室内壁) of corner 4 circles the X2,Y1 corner of the MaxWidth box; corner 3
+    ' is X2,Y2.
+    <Fact>
+    Public Sub RoomWallMark4CirclesTheX2Y1Corner()
+        Ui(Sub()
+               mh.MaxWidthX1(1) = 1000 : mh.MaxWidthX2(1) = 3000 : mh.MaxWidthY1(1) = 1000 : mh.MaxWidthY2(1) = 3000
+               Using p As New KabeChk6.insatu(), page As New Bitmap(200, 200), g = Graphics.FromImage(page)
+                   SetField(p, "bpn", 1) : SetField(p, "jisyakubetu2", 4)
+                   g.ScaleTransform(0.05F, 0.05F)
+                   Invoke(p, "室内壁", g)
+                   mh.MaxWidthX1(1) = 0 : mh.MaxWidthX2(1) = 0 : mh.MaxWidthY1(1) = 0 : mh.MaxWidthY2(1) = 0
+                   Dim inked = Function(cx As Integer, cy As Integer) Enumerable.Range(cx - 4, 9).Any(Function(px) Enumerable.Range(cy - 4, 9).Any(Function(py) page.GetPixel(px, py).A > 0))
+                   Assert.True(inked(150, 50))
+                   Assert.False(inked(150, 150))
+               End Using
+           End Sub)
+    End Sub
+
     ' Runs a print set, recording the section of each page as the dispatcher leaves it.
     Private Shared Function Pages(doc As PrintDocument, p As KabeChk6.insatu, controller As PrintController) As List(Of Integer)
         Dim seen As New List(Of Integer)
