@@ -480,8 +480,8 @@ Partial Public Class SankozuSansyo
                     Exit For
                 End If
             Next k1
-            ' This needs at least one row, so it relies on the rows added above.
-            ListView3.Items(0).Selected = True
+            ' With the standard rows off and no custom spec the list is empty, and nothing is selected.
+            If ListView3.Items.Count > 0 Then ListView3.Items(0).Selected = True
 
         ElseIf Sankozu = 200 Then '早見表
             Width = 500 : Height = 345

@@ -78,4 +78,31 @@ Public Class ReferenceTests
            End Sub)
         Settle()
     End Sub
+
+    ' With the standard rows off (YukaBairituChk) and no custom specification the list is empty:
+    ' it opens with nothing to select.
+    <Fact>
+    Public Sub FloorStiffnessListOpensEmptyWithoutStandardRows()
+        Dim k As KabeChk6.SankozuSansyo = Nothing
+        Ui(Sub()
+               Dim f = MainWindow()
+               CheckTests.Plan(f)
+               For i = 0 To 4 : mh.TokuYukaSiyo(i, 0) = "" : mh.TokuYukaSiyo(i, 1) = "" : Next
+               mh.YukaBairituChk = True
+               k = KabeChk6.My.MyProject.Forms.SankozuSansyo
+               k.ShowInTaskbar = True
+               Try
+                   Invoke(f, "床剛性一覧表ToolStripMenuItem_Click", f.床剛性一覧表ToolStripMenuItem, EventArgs.Empty)
+               Finally
+                   mh.YukaBairituChk = False
+               End Try
+           End Sub)
+        Settle()
+        Ui(Sub()
+               Assert.True(k.Group水平構面仕様.Visible)
+               Assert.Equal(0, k.ListView3.Items.Count)
+               k.Close()
+           End Sub)
+        Settle()
+    End Sub
 End Class
