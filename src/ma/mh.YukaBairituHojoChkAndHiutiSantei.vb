@@ -98,8 +98,8 @@ Partial Module mh
     ''' and the bases are 0.8, 0.48 and 0.24. For example, area 3.0 with type 1 gives 25 and 0.36.
     ''' </summary>
     Public Sub HiutiSantei()
-        ' When the flag is set, the middle band reaches 3.75 instead of 3.3. Types 3 and above are
-        ' then not handled, and both outputs keep their previous values.
+        ' When the flag is set, the middle band reaches 3.75 instead of 3.3. Its table has no
+        ' numbers 30 to 38, so types 3 and above then get no specification, as areas above 5 do.
         If YukaBairituChk = False Then
             If HiutiBangoIN < 3 Then
                 If HiutiMenseki <= 2.5 Then
@@ -223,6 +223,9 @@ Partial Module mh
                     HiutiBangoOUT = ""
                     HiutiYukaBairitu = 0
                 End If
+            Else
+                HiutiBangoOUT = ""
+                HiutiYukaBairitu = 0
             End If
         End If
 

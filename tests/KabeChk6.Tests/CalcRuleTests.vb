@@ -283,6 +283,8 @@ Public Class CalcRuleTests
                Assert.Equal(28, CInt(mh.HiutiBangoOUT)) : Assert.Equal(0.18, CDbl(mh.HiutiYukaBairitu), 6)
                Hiuti(3.5, 1, True)
                Assert.Equal(25, CInt(mh.HiutiBangoOUT)) : Assert.Equal(0.36, CDbl(mh.HiutiYukaBairitu), 6)
+               Hiuti(2.0, 3, True)   ' the wide table has no 30-38: no specification, not the last call's
+               Assert.Equal("", CStr(mh.HiutiBangoOUT)) : Assert.Equal(0.0, CDbl(mh.HiutiYukaBairitu))
                Hiuti(2.0, 4, False)
                Assert.Equal(31, CInt(mh.HiutiBangoOUT)) : Assert.Equal(0.6, CDbl(mh.HiutiYukaBairitu), 6)
                Hiuti(5.1, 0, False)
