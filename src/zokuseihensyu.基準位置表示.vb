@@ -7,7 +7,7 @@ Partial Public Class zokuseihensyu
     Dim gWidth As Integer
     Dim gHeight As Integer
     Dim WkLine As Object
-    Dim WkAry() As Object
+    Dim WkAry(4) As Object
 
     Private Sub 基準位置表示()
         '選択が一点のみでない

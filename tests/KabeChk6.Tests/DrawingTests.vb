@@ -348,6 +348,24 @@ Public Class DrawingTests
            End Sub)
     End Sub
 
+    ' The attribute editor of a picked mode-6 floor, 0 to 3640 square, the centre its reference
+    ' point: the editor opens showing the centre.
+    <Fact>
+    Public Sub AttributeEditorShowsTheReferencePointOfAPickedFloor()
+        Ui(Sub()
+               Dim f = Floor1()
+               mh.WorkSentakuSyile = 6 : mh.WorkStyle = 6 : mh.WWorkLine = 0 : mh.KaitenChk = False
+               mh.SentakuKaku3Count = 0 : mh.SentakuTakakuYukaCount = 0 : mh.SentakuKaku4Count = 0
+               mh.WWxx1 = 0 : mh.WWxx2 = 3640 : mh.WWyy1 = 0 : mh.WWyy2 = 3640 : mh.Kijunten = 0
+               f.属性編集ToolStripMenuItem.Enabled = True
+               f.属性編集ToolStripMenuItem.PerformClick()
+               Dim z = KabeChk6.My.MyProject.Forms.zokuseihensyu
+               Assert.True(z.Visible)
+               Assert.Equal(1820.0, Val(z.TextＸ座標基準.Text))
+               z.Button終了.PerformClick()
+           End Sub)
+    End Sub
+
     ' 床区画線変更 of a picked Y-direction zone, x 1000 to 4640 and y 0 to 3640, its lower side put 1820
     ' below the upper one (base 1): the area is 3640 × 1820, edge 4 back to corner 1 counted.
     <Fact>
