@@ -175,7 +175,7 @@ Partial Public Class zokuseihensyu
             ElseIf ((WorkSentakuSyile = 0) Or (WorkSentakuSyile = 6) Or (WorkSentakuSyile = 10)) Then
                 '種別が単線の場合
 
-                If ((WkAry(1) <> WWxx1) Or (WkAry(2) <> WWxx2) Or (WkAry(3) <> WWyy1) Or (WkAry(4) <> WWyy2)) AndAlso Not KaitenChk Then
+                If Not KaitenChk Then
                     g.DrawEllipse(Aperture, a(1) - 50, a(2) - 50, 100, 100)
                 End If
             End If

@@ -349,7 +349,7 @@ Public Class DrawingTests
     End Sub
 
     ' The attribute editor of a picked mode-6 floor, 0 to 3640 square, the centre its reference
-    ' point: the editor opens showing the centre.
+    ' point: the editor opens showing the centre, and marks it on the board.
     <Fact>
     Public Sub AttributeEditorShowsTheReferencePointOfAPickedFloor()
         Ui(Sub()
@@ -362,6 +362,22 @@ Public Class DrawingTests
                Dim z = KabeChk6.My.MyProject.Forms.zokuseihensyu
                Assert.True(z.Visible)
                Assert.Equal(1820.0, Val(z.TextＸ座標基準.Text))
+               ' Shown again (as a reference radio shows it), the point is ringed in blue on the board;
+               ' the main window is sized to show the board (with the stand-ins it opens at its minimum).
+               Dim size = f.Size, b = f.main_bord, blue = 0
+               f.Size = New Drawing.Size(1000, 800) : b.Visible = True   ' as the floor plan shows it
+               For i = 1 To 10 : Application.DoEvents() : Threading.Thread.Sleep(50) : Next
+               Invoke(z, "基準位置表示")
+               Using shot As New Drawing.Bitmap(b.Width, b.Height)
+                   Using g = Drawing.Graphics.FromImage(shot)
+                       g.CopyFromScreen(b.PointToScreen(Drawing.Point.Empty), Drawing.Point.Empty, shot.Size)
+                   End Using
+                   For x = 0 To shot.Width - 1 : For y = 0 To shot.Height - 1
+                       If shot.GetPixel(x, y).ToArgb() = Drawing.Color.Blue.ToArgb() Then blue += 1
+                   Next : Next
+               End Using
+               f.Size = size
+               Assert.True(blue > 0)
                z.Button終了.PerformClick()
            End Sub)
     End Sub
