@@ -445,9 +445,7 @@ Partial Public Class insatu
         If Check柱の小径.Checked Then
             btv = ma.ml.luy
             textSize = g.MeasureString(btv, fnt, 2000, fmt)
-            If Not maincad.Check柱負担4印刷.Checked Then
-                btv = ma.ml.ΜБ()
-            ElseIf maincad.Check柱負担4印刷.Checked And maincad.Check柱負担5印刷.Checked Then
+            If maincad.Check柱負担4印刷.Checked And maincad.Check柱負担5印刷.Checked Then
                 btv = ma.ml.ΜВ()
             Else
                 btv = ma.ml.ΜБ()

@@ -637,9 +637,7 @@ GTO12:
         If Check柱の小径.Checked = True Then
             btv = ma.ml.luy()
             ss2 = aa.MeasureString(btv, gp, 2000, sf)
-            If My.Forms.maincad.Check柱負担4印刷.Checked = False Then
-                btv = ma.ml.ΜБ()
-            ElseIf My.Forms.maincad.Check柱負担4印刷.Checked = True And My.Forms.maincad.Check柱負担5印刷.Checked = True Then
+            If My.Forms.maincad.Check柱負担4印刷.Checked = True And My.Forms.maincad.Check柱負担5印刷.Checked = True Then
                 btv = ma.ml.ΜВ()
             Else
                 btv = ma.ml.ΜБ()
