@@ -181,7 +181,7 @@ Public Class PrintTests
     End Sub
 
     ' One page drawn by the named routine on an 800 × 1200 bitmap in millimetres, as PNG bytes.
-    Private Shared Function PagePng(p As KabeChk6.insatu, routine As String) As Byte()
+    Friend Shared Function PagePng(p As Object, routine As String) As Byte()
         Using b As New Bitmap(800, 1200), g = Graphics.FromImage(b), m As New MemoryStream()
             g.PageUnit = GraphicsUnit.Millimeter
             Invoke(p, routine, g)

@@ -184,15 +184,6 @@ Public Class WeightPrintTests
            End Sub)
     End Sub
 
-    ' One page drawn by the named betakiso routine on a bitmap, as PNG bytes.
-    Private Shared Function BetaPage(b As KabeChk6.betakiso, routine As String) As Byte()
-        Using page As New Bitmap(800, 1200), g = Graphics.FromImage(page), m As New MemoryStream()
-            Invoke(b, routine, g)
-            page.Save(m, Imaging.ImageFormat.Png)
-            Return m.ToArray()
-        End Using
-    End Function
-
     ' Ten beams on the indoor beam table (printbuiltin): three blocks of two fill a page, which asks for
     ' the next; that page ends at the last pair.
     <Fact>
@@ -203,10 +194,10 @@ Public Class WeightPrintTests
                    Dim rows = CType(GetField(b, "kijyun_kiso_teima"), Object(,))
                    For r = 0 To 9 : rows(r, 0) = "FG" & (r + 1) : Next
                    SetField(b, "r1ymd", 0)
-                   BetaPage(b, "printbuiltin")
+                   PrintTests.PagePng(b, "printbuiltin")
                    Assert.Equal(2, CInt(GetField(b, "BetaPrintSheetNo")))
                    Assert.Equal(6, CInt(GetField(b, "r1ymd")))
-                   BetaPage(b, "printbuiltin")
+                   PrintTests.PagePng(b, "printbuiltin")
                    Assert.Equal(1, CInt(GetField(b, "BetaPrintSheetNo")))
                    Assert.Equal(8, CInt(GetField(b, "r1ymd")))
                End Using
@@ -225,7 +216,7 @@ Public Class WeightPrintTests
                Using b As New KabeChk6.betakiso()
                    For Each w In {"20", "30"}
                        f.Label簡１壁重量.Text = w : mh.ベタ基礎印刷頁 = 0   ' the same page number on both
-                       drawn.Add(BetaPage(b, "ベタ基礎荷重表印刷"))
+                       drawn.Add(PrintTests.PagePng(b, "ベタ基礎荷重表印刷"))
                    Next
                End Using
                f.Label簡１壁重量.Text = "" : f.Label簡２壁重量.Text = "" : mh.Kaidate = 0
