@@ -1197,14 +1197,14 @@ L2:
         g.DrawString(str1, fnt, System.Drawing.Brushes.Black, x, y)
 
         ' Height divided by 1000, e.g. 2800 becomes 2.8, printed with the lmt() pattern. On a
-        ' two-storey sheet the field is chosen by bpj, not by floorNo: bpj 3 reads Text階高２階 and
-        ' bpj 4 reads Text階高１階.
+        ' two-storey sheet the field is chosen by floorNo, as the wall-area buttons choose it:
+        ' storey 1 reads Text階高２階 and storey 2 reads Text階高１階.
         If ma.mh.Kaidate = 0 Then
             calc = Val(maincad.Text階高平家.Text) / 1000
         ElseIf ma.mh.Kaidate = 1 Then
-            If bpj = 3 Then
+            If floorNo = 1 Then
                 calc = Val(maincad.Text階高２階.Text) / 1000
-            ElseIf bpj = 4 Then
+            ElseIf floorNo = 2 Then
                 calc = Val(maincad.Text階高１階.Text) / 1000
             End If
         End If
@@ -1503,14 +1503,14 @@ L2:
         y = bqx - sz.Height / 2
         g.DrawString(str1, fnt, System.Drawing.Brushes.Black, x, y)
 
-        ' Same height rule as the outer wall: divided by 1000, with the field chosen by bpj on a
-        ' two-storey sheet.
+        ' Same height rule as the outer wall: divided by 1000, with the field chosen by floorNo on
+        ' a two-storey sheet.
         If ma.mh.Kaidate = 0 Then
             calc = Val(maincad.Text階高平家.Text) / 1000
         ElseIf ma.mh.Kaidate = 1 Then
-            If bpj = 3 Then
+            If floorNo = 1 Then
                 calc = Val(maincad.Text階高２階.Text) / 1000
-            ElseIf bpj = 4 Then
+            ElseIf floorNo = 2 Then
                 calc = Val(maincad.Text階高１階.Text) / 1000
             End If
         End If

@@ -376,6 +376,27 @@ Public Class PrintTests
            End Sub)
     End Sub
 
+    ' The column-size load sheet (柱小径描画1) of a two-storey project: the wall tables of each
+    ' storey's pass print that storey's own height, so each of the two heights changes the page.
+    <Fact>
+    Public Sub LoadSheetWallTablesPrintEachStoreysHeight()
+        Ui(Sub()
+               Dim f = MainWindow()
+               Dim was = {f.Text階高１階.Text, f.Text階高２階.Text}
+               mh.Kaidate = 1
+               Dim drawn As New List(Of Byte())
+               Using p As New KabeChk6.insatu()
+                   For Each h In {({"2900", "2800"}), ({"3000", "2800"}), ({"2900", "2700"})}
+                       f.Text階高１階.Text = h(0) : f.Text階高２階.Text = h(1)
+                       drawn.Add(PagePng(p, "柱小径描画1"))
+                   Next
+               End Using
+               f.Text階高１階.Text = was(0) : f.Text階高２階.Text = was(1) : mh.Kaidate = 0
+               Assert.NotEqual(drawn(0), drawn(1))
+               Assert.NotEqual(drawn(0), drawn(2))
+           End Sub)
+    End Sub
+
     ' The contents page counts the wall-quantity section's grade page (準耐力壁等計算描画2) where the
     ' sequencer prints it: seismic grade above 1, or wind grade 2 with seismic grade 1.
     <Fact>
