@@ -301,9 +301,10 @@ jkj:
         '　描画開始
         '**********************
         PictureBox1.Width = 815
-        ' The canvas starts 2000 px high. The end of the method sets the control height to ys +
-        ' 20, while the bitmap keeps its 2000 px.
-        PictureBox1.Height = 2000
+        ' The canvas starts 2510 px high, the most the sheet takes: 30 specification rows of 47 px
+        ' and the 20 special-wall rows of 48 px end at ys 2490. The end of the method sets the
+        ' control height to ys + 20, while the bitmap keeps its 2510 px.
+        PictureBox1.Height = 2510
         If PictureBox1.Width < 10 Then Exit Sub
         If PictureBox1.Height < 10 Then Exit Sub
         b = New Bitmap(PictureBox1.Width, PictureBox1.Height)

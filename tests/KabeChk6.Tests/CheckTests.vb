@@ -168,6 +168,31 @@ Public Class CheckTests
            End Sub)
     End Sub
 
+    ' The wall-specification sheet (DrawKabeSiyoSheet) of twenty distinct specifications (type 30,
+    ' options 0 and 1 at ten factors) and a special wall: its last rule, below 2000 px, is on the picture.
+    <Fact>
+    Public Sub WallSpecificationSheetKeepsRowsBelow2000Px()
+        Ui(Sub()
+               Dim f = MainWindow()
+               Dim was = f.Radio軸組工法.Checked
+               f.Radio軸組工法.Checked = True
+               mh.LineCount = 0
+               For i = 1 To 20
+                   Row(4, 0, 0, 910, 0, 1, 0.5 * ((i + 1) \ 2))
+                   mh.CadData(i, 10) = 30 : mh.CadData(i, 11) = i Mod 2
+               Next
+               ' The special wall: column 10 holds the code ml.kqp (hidden; the stand-in's "").
+               Row(4, 0, 0, 910, 0, 1, 1) : mh.CadData(21, 10) = ma.ml.kqp() : mh.CadData(21, 15) = 1
+               Using k As New KabeChk6.SetugoKekka()
+                   Invoke(k, "DrawKabeSiyoSheet")
+                   Dim bottom = k.PictureBox1.Height - 20
+                   mh.LineCount = 0 : f.Radio軸組工法.Checked = was
+                   Assert.True(bottom > 2000)
+                   Assert.True(bottom < k.PictureBox1.Image.Height AndAlso CType(k.PictureBox1.Image, Bitmap).GetPixel(400, bottom).A > 0)
+               End Using
+           End Sub)
+    End Sub
+
 
 
 End Class
