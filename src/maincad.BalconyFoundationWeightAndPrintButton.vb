@@ -25,7 +25,7 @@ Partial Public Class maincad
         If Radio積雪無.Checked = True Then
             temp = (Val(Textバル荷重1.Text) + Val(Textバル積載1.Text) + Val(Textバル断熱荷重1.Text)) * Val(Textバル面積1.Text)
         Else
-            temp = (Val(Textバル荷重1.Text) + Val(Textバル積載1.Text) + Val(Textバル断熱荷重1.Text) + Val(Textバル断熱荷重1.Text)) * Val(Textバル面積1.Text)
+            temp = (Val(Textバル荷重1.Text) + Val(Textバル積載1.Text) + Val(Textバル断熱荷重1.Text) + Val(Textバル積雪荷重1.Text)) * Val(Textバル面積1.Text)
         End If
         ' Rounds up to two decimals: 12.3412 becomes 1234.12 + 0.9 = 1235.02, truncated to 1235,
         ' giving 12.35. An exact 12.34 stays 12.34 because 1234.9 truncates to 1234.

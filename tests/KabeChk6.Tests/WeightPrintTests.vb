@@ -279,6 +279,25 @@ Public Class WeightPrintTests
            End Sub)
     End Sub
 
+    ' Detailed balcony weight with snow: the snow load is added once.
+    <Fact>
+    Public Sub BalconyWeightWithSnowAddsTheSnowLoad()
+        Ui(Sub()
+               Dim f = Fresh()
+               f.Radio積雪有.Checked = True
+               Try
+                   f.Textバル荷重1.Text = "0.6" : f.Textバル積載1.Text = "1.8" : f.Textバル地震時積載1.Text = "0.6"
+                   f.Textバル断熱荷重1.Text = "0.1" : f.Textバル積雪荷重1.Text = "0.5" : f.Textバル面積1.Text = "10"
+                   Reveal(f.Buttonバル床重量計算1)
+                   f.Buttonバル床重量計算1.PerformClick()
+                   ' (0.6 + 1.8 + 0.1 + 0.5) * 10 = 30.
+                   Assert.Equal(30.0, Val(f.Textバル重量1.Text), 3)
+               Finally
+                   f.Radio積雪無.Checked = True
+               End Try
+           End Sub)
+    End Sub
+
     ' The detailed eaves choice fills the spans of the drawn plan in metres.
     <Fact>
     Public Sub DetailedEavesShowsSpansInMetres()
