@@ -43,7 +43,7 @@ Partial Public Class maincad
         If Radio積雪無.Checked = True Then
             temp = (Val(Textバル荷重1.Text) + Val(Textバル地震時積載1.Text) + Val(Textバル断熱荷重1.Text)) * Val(Textバル面積1.Text)
         Else
-            temp = (Val(Textバル荷重1.Text) + Val(Textバル地震時積載1.Text) + Val(Textバル断熱荷重1.Text) + Val(Textバル断熱荷重1.Text)) * Val(Textバル面積1.Text)
+            temp = (Val(Textバル荷重1.Text) + Val(Textバル地震時積載1.Text) + Val(Textバル断熱荷重1.Text) + Val(Textバル積雪荷重1.Text)) * Val(Textバル面積1.Text)
         End If
 
         temp = Fix(temp * 100 + 0.9) / 10 ^ 2

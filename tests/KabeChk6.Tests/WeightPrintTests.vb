@@ -279,7 +279,7 @@ Public Class WeightPrintTests
            End Sub)
     End Sub
 
-    ' Detailed balcony weight with snow: the snow load is added once.
+    ' Detailed balcony weight with snow: the snow load is added once to the weight and to the seismic weight.
     <Fact>
     Public Sub BalconyWeightWithSnowAddsTheSnowLoad()
         Ui(Sub()
@@ -290,8 +290,9 @@ Public Class WeightPrintTests
                    f.Textバル断熱荷重1.Text = "0.1" : f.Textバル積雪荷重1.Text = "0.5" : f.Textバル面積1.Text = "10"
                    Reveal(f.Buttonバル床重量計算1)
                    f.Buttonバル床重量計算1.PerformClick()
-                   ' (0.6 + 1.8 + 0.1 + 0.5) * 10 = 30.
+                   ' (0.6 + 1.8 + 0.1 + 0.5) * 10 = 30; seismic (0.6 + 0.6 + 0.1 + 0.5) * 10 = 18.
                    Assert.Equal(30.0, Val(f.Textバル重量1.Text), 3)
+                   Assert.Equal(18.0, Val(f.Textバル地震時重量1.Text), 3)
                Finally
                    f.Radio積雪無.Checked = True
                End Try
