@@ -26,11 +26,10 @@ Partial Public Class maincad
 
         For i = 0 To Me.給紙SUBList.Items.Count - 1
             A = Me.給紙SUBList.Items.Item(i).ToString
-            ' If the first marker is absent, InStr returns 0 and Mid keeps the whole string. The
-            ' text must contain the second marker, because otherwise Left receives -1 and raises
-            ' ArgumentException.
+            ' If the first marker is absent, InStr returns 0 and Mid keeps the whole string. If the
+            ' second marker is absent, Left is skipped and the whole string is kept as well.
             A = Mid(A, InStr(A, "吸気") + 1)
-            A = Strings.Left(A, InStr(A, "エクジット") - 1)
+            If InStr(A, "エクジット") > 0 Then A = Strings.Left(A, InStr(A, "エクジット") - 1)
             A = Trim(A)
             Me.給紙選択Combo.Items.Add(A)
         Next i

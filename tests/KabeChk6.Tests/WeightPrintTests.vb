@@ -248,6 +248,20 @@ Public Class WeightPrintTests
            End Sub)
     End Sub
 
+    ' The print panel's printer choice lists each tray of the printer, also a tray whose text holds
+    ' neither marker. The CUPS PDF queue has no tray, so one is added; choosing the same printer
+    ' again (the combo's trailing space is trimmed) keeps it.
+    <Fact>
+    Public Sub PrinterChoiceListsATrayWithoutTheMarkers()
+        Ui(Sub()
+               Dim f = Fresh()
+               f.プリンター選択Combo.Text = "PDF"
+               f.PrintDocument1.PrinterSettings.PaperSources.Add(New System.Drawing.Printing.PaperSource With {.SourceName = "Tray 1"})
+               f.プリンター選択Combo.Text = "PDF "
+               Assert.Equal(1, f.給紙選択Combo.Items.Count)
+           End Sub)
+    End Sub
+
     <Fact>
     Public Sub SnowAndRoofLoadsFollowDepthEavesAndSlope()
         Ui(Sub()
