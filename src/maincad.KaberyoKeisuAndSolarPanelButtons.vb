@@ -102,13 +102,13 @@ Partial Public Class maincad
         補正後壁量 = 0
 
         If MessageBox.Show(ml.neu, ml.kfm, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.Yes Then
-            ' Only method 11 copies the required coefficients into Hoho1Kaberyo. CSng needs
-            ' numeric text here: unlike Val, it raises an exception on blank input.
+            ' Only method 11 copies the required coefficients into Hoho1Kaberyo. Val reads a blank
+            ' or non-numeric box as 0, and a 0 clears the labels below.
             If mh.KeisanHoho = 11 Then
                 If mh.Kaidate = 0 Then
                     ' A single-storey house (Kaidate 0) takes the roof-layer coefficient as its
                     ' first-floor value.
-                    mh.Hoho1Kaberyo(0) = CSng(Text必要壁量係数R層.Text)
+                    mh.Hoho1Kaberyo(0) = Val(Text必要壁量係数R層.Text)
                     If mh.Hoho1Kaberyo(0) > 0 Then
                         Label地震１階.Text = CStr(mh.Hoho1Kaberyo(0))
                     Else
@@ -117,8 +117,8 @@ Partial Public Class maincad
                 ElseIf mh.Kaidate = 1 Then
                     ' Two storeys: index 1 is the second floor from the R layer, and index 0 is
                     ' the first floor from layer 2.
-                    mh.Hoho1Kaberyo(1) = CSng(Text必要壁量係数R層.Text)
-                    mh.Hoho1Kaberyo(0) = CSng(Text必要壁量係数2層.Text)
+                    mh.Hoho1Kaberyo(1) = Val(Text必要壁量係数R層.Text)
+                    mh.Hoho1Kaberyo(0) = Val(Text必要壁量係数2層.Text)
                     ' Both floors must be positive, or both labels are cleared.
                     If mh.Hoho1Kaberyo(0) > 0 And mh.Hoho1Kaberyo(1) > 0 Then
                         Label地震２階.Text = CStr(mh.Hoho1Kaberyo(1))

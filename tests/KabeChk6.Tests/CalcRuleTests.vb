@@ -37,6 +37,23 @@ Public Class CalcRuleTests
            End Sub)
     End Sub
 
+    ' Button耐震壁量修正 (method 11) copies the required coefficients to the seismic labels; a blank
+    ' coefficient box counts as 0 and clears the labels.
+    <Fact>
+    Public Sub SeismicCorrectionWithABlankCoefficientClearsTheLabels()
+        Ui(Sub()
+               Dim f = MainWindow()
+               mh.KeisanHoho = 11 : mh.Kaidate = 1 : mh.TaiSinTokyu = 1
+               f.Label地震１階.Text = "15" : f.Label地震２階.Text = "12"
+               f.Text必要壁量係数R層.Text = "12" : f.Text必要壁量係数2層.Text = ""
+               Harness.Answer = FileJobTests.Yes
+               Invoke(f, "Button耐震壁量修正_Click", f, EventArgs.Empty)
+               Harness.Answer = DialogResult.OK
+               Assert.Equal("", f.Label地震１階.Text)
+               Assert.Equal("", f.Label地震２階.Text)
+           End Sub)
+    End Sub
+
     ' The heavy-snow depth the user picked comes back after a switch to the general area and back,
     ' whatever the stored default depth.
     <Fact>
