@@ -117,13 +117,13 @@ NETROCK:
         If Dir(ml.YOMIKOMIDRIVE & ml.NETWORKLOCK, FileAttribute.Normal) <> "" Then
             DateTime = System.IO.File.GetCreationTime(ml.YOMIKOMIDRIVE & ml.NETWORKLOCK)
             If FozonHenkoChk2 Then
-                ' Age is taken against Datechk, not the current clock. Math.Abs makes a creation
-                ' time in the future count the same as one in the past.
-                If Math.Abs(DateDiff("day", Datechk, DateTime)) >= 1 Then
+                ' Age is taken against the current clock. Math.Abs makes a creation time in the
+                ' future count the same as one in the past.
+                If Math.Abs(DateDiff("d", Now, DateTime)) >= 1 Then
                     System.IO.File.Delete(ml.YOMIKOMIDRIVE & ml.NETWORKLOCK)
                 End If
             Else
-                If Math.Abs(DateDiff("day", Datechk, DateTime)) >= 1 Then
+                If Math.Abs(DateDiff("d", Now, DateTime)) >= 1 Then
                     Kill(ml.YOMIKOMIDRIVE & ml.NETWORKLOCK)
                 End If
             End If
@@ -132,11 +132,11 @@ NETROCK:
         If Dir(ml.YOMIKOMIDRIVE & ml.FILESAVELOCK, FileAttribute.Normal) <> "" Then
             DateTime = System.IO.File.GetCreationTime(ml.YOMIKOMIDRIVE & ml.FILESAVELOCK)
             If FozonHenkoChk2 Then
-                If Math.Abs(DateDiff("day", Datechk, DateTime)) >= 1 Then
+                If Math.Abs(DateDiff("d", Now, DateTime)) >= 1 Then
                     System.IO.File.Delete(ml.YOMIKOMIDRIVE & ml.FILESAVELOCK)
                 End If
             Else
-                If Math.Abs(DateDiff("day", Datechk, DateTime)) >= 1 Then
+                If Math.Abs(DateDiff("d", Now, DateTime)) >= 1 Then
                     Kill(ml.YOMIKOMIDRIVE & ml.FILESAVELOCK)
                 End If
             End If
