@@ -599,10 +599,9 @@ Partial Public Class insatu
                     PMEb = PMEi + (X * 3)
                     ｺｳ.DrawString(i1, PFont, Brushes.Black, PMEa, PMEb)
 
-                    ' This limit counts only the performance rows, with X starting again at 1. It
-                    ' therefore ends the loop only when there are at least 77 of them, however
-                    ' many wall rows came before.
-                    If X = 77 Then PMEi = PMEi + (X + 1) * 3 : GoTo 次ぺージが必要
+                    ' The limit adds the wall-row count, so wall rows and performance rows
+                    ' together stop at 77.
+                    If mh.KabeMaisuDataX(bpn) + X = 77 Then PMEi = PMEi + (X + 1) * 3 : GoTo 次ぺージが必要
 
                 Next
 
@@ -924,9 +923,9 @@ Partial Public Class insatu
                     PMEb = PMEi + (X * 3)
                     ｺｳ.DrawString(i1, PFont, Brushes.Black, PMEa, PMEb)
 
-                    ' In this branch the limit adds the wall-row count, so wall rows and
-                    ' performance rows together stop at 77. The test is an equality, so it
-                    ' triggers only when the sum reaches exactly 77 inside this loop.
+                    ' As in the X branch, wall rows and performance rows together stop at 77.
+                    ' The test is an equality, so it triggers only when the sum reaches exactly
+                    ' 77 inside this loop.
                     If mh.KabeMaisuDataY(bpn) + X = 77 Then PMEi = PMEi + (X + 1) * 3 : GoTo 次ぺージが必要
 
                 Next
