@@ -1027,6 +1027,8 @@ Partial Public Class insatu
         ' The totals row sits 4 units below the totals header.
         PMEi = PMEi + 4
 
+        ' Method 21 formats no totals, so its totals columns stay blank.
+        i1 = ""
         If mh.KeisanHoho <> 21 Then
             If bpk = 1 Then
                 i1 = Format(mh.Seino_SumKabeRyoX(bpn), ml.kfa())
