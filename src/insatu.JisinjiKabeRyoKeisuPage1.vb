@@ -675,6 +675,49 @@ L1:
                     End If
                 End If
             ElseIf bpn = 3 Then
+                bn = ""
+
+                If Val(mh.YukaSyuturyokuData3(pc, 8)) = 0 Then
+                    bn = mh.YukaSyuturyokuData3(pc, 8)
+                End If
+
+                If mh.YukaSyuturyokuData3(pc, 5) = 2 And bn = ml.ҹ Then
+                    pstr = ml.ΠΥ
+                ElseIf mh.YukaSyuturyokuData3(pc, 5) = 2 And bn <> ml.ҹ Then
+                    If Len(mh.YukaSyuturyokuData3(pc, 8)) > 3 Then
+                        pstr = mh.YukaSyuturyokuData3(pc, 8)
+                        TruncatePstrToByteLimit()
+                        pstr = ml.ΠΦ & pstr
+                    Else
+                        pstr = ml.ΠΦ & mh.YukaSyuturyokuData3(pc, 8)
+                    End If
+                ElseIf mh.YukaSyuturyokuData3(pc, 5) = 10 And mh.YukaSyuturyokuData3(pc, 7) = 99999999 Then
+                    pstr = ml.lmc
+                ElseIf mh.YukaSyuturyokuData3(pc, 5) = 10 Then
+                    If InStr(mh.YukaSyuturyokuData3(pc, 8), ml.nrj) > 0 Then
+                        pstr = ml.ljr
+                    Else
+                        pstr = ml.mrc
+                    End If
+                ElseIf mh.YukaSyuturyokuData3(pc, 5) = 500 And bn = ml.ҹ Then
+                    pstr = ml.ΠΧ
+                ElseIf mh.YukaSyuturyokuData3(pc, 5) = 500 And bn <> ml.ҹ Then
+                    If Len(mh.YukaSyuturyokuData3(pc, 8)) > 3 Then
+                        pstr = mh.YukaSyuturyokuData3(pc, 8)
+                        TruncatePstrToByteLimit()
+                        pstr = ml.ΠΨ & pstr
+                    Else
+                        pstr = ml.ΠΨ & mh.YukaSyuturyokuData3(pc, 8)
+                    End If
+                Else
+                    If Len(mh.YukaSyuturyokuData3(pc, 8)) > 3 Then
+                        pstr = mh.YukaSyuturyokuData3(pc, 8)
+                        TruncatePstrToByteLimit()
+                        pstr = ml.ΠΩ & pstr
+                    Else
+                        pstr = ml.ΠΩ & mh.YukaSyuturyokuData3(pc, 8)
+                    End If
+                End If
             End If
 
             ' The member text is drawn at 8 points, left-aligned at 163, without padding.

@@ -88,6 +88,28 @@ Public Class PrintTests
            End Sub)
     End Sub
 
+    ' The floor-area page of the level 3 pass (Kaidate 2), one floor row: its member column shows
+    ' the row's own name, so a named row prints otherwise than an unnamed one.
+    <Fact>
+    Public Sub Level3AreaRowPrintsItsMemberName()
+        Ui(Sub()
+               mh.OmomiChk = False : mh.YukamensekiKoryoChk = False : mh.Kaidate = 2
+               mh.PLeft = 0 : mh.PTop = 0
+               mh.SumYukaMenseki(3) = 50 : mh.YukaMaisu(3) = 1
+               For c = 0 To 9 : mh.YukaSyuturyokuData3(1, c) = 0 : Next
+               mh.YukaSyuturyokuData3(1, 5) = 2
+               Dim drawn As New List(Of Byte())
+               Using p As New KabeChk6.insatu()
+                   For Each name In {"", "AB"}
+                       SetField(p, "bpn", 3) : mh.YukaSyuturyokuData3(1, 8) = name
+                       drawn.Add(PagePng(p, "地震時壁量係数描画1"))
+                   Next
+               End Using
+               mh.Kaidate = 0 : mh.SumYukaMenseki(3) = 0 : mh.YukaMaisu(3) = 0
+               Assert.NotEqual(drawn(0), drawn(1))
+           End Sub)
+    End Sub
+
     ' The wall-quantity table (壁量計算Y描画) of a floor with 77 performance rows in X, the most a
     ' page takes: the totals and the frame's bottom rule sit below the rows, so no rule crosses the
     ' body at x = 100 mm between the header (18 mm) and the last row (16.5 + 77 × 3 mm). (The wall
