@@ -1231,9 +1231,9 @@ L2:
                             Else
                                 pstr = ml.mrc
                             End If
-                        ElseIf mh.YukaSyuturyokuData2(pc, 5) = 500 And bn = ml.ҹ Then
+                        ElseIf mh.YukaSyuturyokuData2(pc, 5) = 500 And mh.YukaSyuturyokuData2(pc, 8) = ml.ҹ Then
                             pstr = ml.ΠΧ
-                        ElseIf mh.YukaSyuturyokuData2(pc, 5) = 500 And bn <> ml.ҹ Then
+                        ElseIf mh.YukaSyuturyokuData2(pc, 5) = 500 And mh.YukaSyuturyokuData2(pc, 8) <> ml.ҹ Then
                             If Len(mh.YukaSyuturyokuData2(pc, 8)) > 3 Then
                                 pstr = mh.YukaSyuturyokuData2(pc, 8)
                                 TruncatePstrToByteLimit()

@@ -110,6 +110,28 @@ Public Class PrintTests
            End Sub)
     End Sub
 
+    ' The same page's level 2 subsection (rows flagged 2, Kaidate 1): a row of type 500 is labelled
+    ' by its own name, not by the name the main list left behind.
+    <Fact>
+    Public Sub Level2SubsectionRowOfType500PrintsItsMemberName()
+        Ui(Sub()
+               mh.OmomiChk = False : mh.YukamensekiKoryoChk = False : mh.Kaidate = 1
+               mh.PLeft = 0 : mh.PTop = 0
+               mh.SumYukaMenseki(2) = 50 : mh.YukaMaisu(2) = 1
+               For c = 0 To 9 : mh.YukaSyuturyokuData2(1, c) = 0 : Next
+               mh.YukaSyuturyokuData2(1, 5) = 500 : mh.YukaSyuturyokuData2(1, 9) = 2
+               Dim drawn As New List(Of Byte())
+               Using p As New KabeChk6.insatu()
+                   For Each name In {"", "AB"}
+                       SetField(p, "bpn", 2) : mh.YukaSyuturyokuData2(1, 8) = name
+                       drawn.Add(PagePng(p, "地震時壁量係数描画1"))
+                   Next
+               End Using
+               mh.Kaidate = 0 : mh.SumYukaMenseki(2) = 0 : mh.YukaMaisu(2) = 0 : mh.YukaSyuturyokuData2(1, 9) = 0
+               Assert.NotEqual(drawn(0), drawn(1))
+           End Sub)
+    End Sub
+
     ' The wall-quantity table (壁量計算Y描画) of a floor with 77 performance rows in X, the most a
     ' page takes: the totals and the frame's bottom rule sit below the rows, so no rule crosses the
     ' body at x = 100 mm between the header (18 mm) and the last row (16.5 + 77 × 3 mm). (The wall
