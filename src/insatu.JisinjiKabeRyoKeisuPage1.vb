@@ -2212,6 +2212,8 @@ L5:
             stFont = New Font(mh.InsatuFont, stSize, FontStyle.Regular)
             If bst Then
                 pstr = ml.Πσ
+            Else
+                pstr = ""
             End If
             ms = g.MeasureString(pstr, stFont, 1000, sf)
             cx = mh.PLeft + 180 - ms.Width

@@ -132,6 +132,29 @@ Public Class PrintTests
            End Sub)
     End Sub
 
+    ' The same page of a one-storey project whose only slope (CadData kind 10) is of the type with
+    ' column 15 = 1: the deduction note has no text for that type, so a deducted area leaves the
+    ' page as it is.
+    <Fact>
+    Public Sub DeductionNoteOfTheOtherSlopeTypeIsBlank()
+        Ui(Sub()
+               mh.OmomiChk = False : mh.YukamensekiKoryoChk = False : mh.Kaidate = 0
+               mh.PLeft = 0 : mh.PTop = 0
+               mh.SumYukaMenseki(1) = 50 : mh.YukaMaisu(1) = 0 : mh.SumNY(1) = 120
+               mh.LineCount = 1 : mh.CadData(1, 0) = 10 : mh.CadData(1, 15) = 1
+               Dim drawn As New List(Of Byte())
+               Using p As New KabeChk6.insatu()
+                   For Each area In {0, 5}
+                       SetField(p, "bpn", 1) : mh.KoyauraSakujoMenseki(1) = area
+                       drawn.Add(PagePng(p, "地震時壁量係数描画1"))
+                   Next
+               End Using
+               mh.LineCount = 0 : mh.CadData(1, 0) = 0 : mh.CadData(1, 15) = 0
+               mh.SumYukaMenseki(1) = 0 : mh.SumNY(1) = 0 : mh.KoyauraSakujoMenseki(1) = 0
+               Assert.Equal(drawn(0), drawn(1))
+           End Sub)
+    End Sub
+
     ' The wall-quantity table (壁量計算Y描画) of a floor with 77 performance rows in X, the most a
     ' page takes: the totals and the frame's bottom rule sit below the rows, so no rule crosses the
     ' body at x = 100 mm between the header (18 mm) and the last row (16.5 + 77 × 3 mm). (The wall
