@@ -298,6 +298,9 @@ Public Class WeightPrintTests
     Public Sub BalconyWeightWithSnowAddsTheSnowLoad()
         Ui(Sub()
                Dim f = Fresh()
+               mh.KankyoSettei(310) = "2900" : mh.KankyoSettei(311) = "2900" : mh.KankyoSettei(312) = "2900"
+               ' The balcony group shows for two storeys only; another test may leave one storey chosen.
+               f.Radio２階建.Checked = True
                f.Radio積雪有.Checked = True
                Try
                    f.Textバル荷重1.Text = "0.6" : f.Textバル積載1.Text = "1.8" : f.Textバル地震時積載1.Text = "0.6"
